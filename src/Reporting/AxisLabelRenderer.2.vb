@@ -218,14 +218,14 @@ Partial Module AxisLabelRenderer
                                 ' of 100 gives 15; anything below 1 is raised to 1.
                                 ProbPlot.DataLabel.Font.Size = (ISym.PcntSize / 100.0F) * (PctFSize / 100.0) * ProbPlot.DataLabel.Font.Size
                                 If ProbPlot.DataLabel.Font.Size < 1 Then ProbPlot.DataLabel.Font.Size = 1
-                                AxisHelper.AddDataLabelScatter(GX, GY, ProbPlot.DataLabel, ProbPlot.DataLabelPosition, g)
+                                AxisHelper.DrawDataLabel(GX, GY, ProbPlot.DataLabel, ProbPlot.DataLabelPosition, g)
                                 ProbPlot.DataLabel.Color = TempC
                                 ProbPlot.DataLabel.Font.Size = TempS
                             Else
                                 ISym = AxisHelper.FormatSymbol(grp, ProbPlot.Symbols)
                                 TempC = ProbPlot.DataLabel.Color
                                 ProbPlot.DataLabel.Color = PlotRenderer3.GetFillColor(ISym.Fill).ToArgb
-                                AxisHelper.AddDataLabelScatter(GX, GY, ProbPlot.DataLabel, ProbPlot.DataLabelPosition, g)
+                                AxisHelper.DrawDataLabel(GX, GY, ProbPlot.DataLabel, ProbPlot.DataLabelPosition, g)
                                 ProbPlot.DataLabel.Color = TempC
                             End If
                         Else
@@ -234,10 +234,10 @@ Partial Module AxisLabelRenderer
                                 TempS = ProbPlot.DataLabel.Font.Size
                                 ProbPlot.DataLabel.Font.Size = (ISym.PcntSize / 100.0F) * (PctFSize / 100.0) * ProbPlot.DataLabel.Font.Size
                                 If ProbPlot.DataLabel.Font.Size < 1 Then ProbPlot.DataLabel.Font.Size = 1
-                                AxisHelper.AddDataLabelScatter(GX, GY, ProbPlot.DataLabel, ProbPlot.DataLabelPosition, g)
+                                AxisHelper.DrawDataLabel(GX, GY, ProbPlot.DataLabel, ProbPlot.DataLabelPosition, g)
                                 ProbPlot.DataLabel.Font.Size = TempS
                             Else
-                                AxisHelper.AddDataLabelScatter(GX, GY, ProbPlot.DataLabel, ProbPlot.DataLabelPosition, g)
+                                AxisHelper.DrawDataLabel(GX, GY, ProbPlot.DataLabel, ProbPlot.DataLabelPosition, g)
                             End If
                         End If
                     End If

@@ -162,7 +162,7 @@ Partial Module AxisScaling2
                PlotRenderer3.ComputeAxisRange(axisParms)
 
                'Add zero in list depending on data limits
-               AxisHelper.AddZeroRefCoded(0, axisParms)
+               AxisHelper.AddZeroRef(0, axisParms)
 
          End Select
       End With

@@ -22,7 +22,7 @@ Partial Module BarChartRenderer
         e.Meta.InitializeAxes(e.PlotData.Orientation)
         e.PlotData.AllocateArrays()
 
-        AxisHelper.InitializeAxisLabels(e.Axis, d.SPL.Labels)
+        AxisHelper.ApplyAxisLabels(e.Axis, d.SPL.Labels)
 
         Dim GrpHorz As Integer = 2
         Dim NumHorz As Integer = 3

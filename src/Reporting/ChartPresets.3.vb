@@ -238,9 +238,9 @@ Partial Module ChartPresets
                         ' size of the symbol that was just drawn.
                         If plot.DataLabel.Text <> "" Then
                           If outOfControl Then
-                            AxisHelper.DrawPointLabel(symbolX, symbolY, plot.DataLabel, plot.DataLabelPosition, plot.OutofControlSymbol.PcntSize, gr)
+                            AxisHelper.DrawDataLabel(symbolX, symbolY, plot.DataLabel, plot.DataLabelPosition, plot.OutofControlSymbol.PcntSize, gr)
                           Else
-                            AxisHelper.DrawPointLabel(symbolX, symbolY, plot.DataLabel, plot.DataLabelPosition, plot.InControlSymbol.PcntSize, gr)
+                            AxisHelper.DrawDataLabel(symbolX, symbolY, plot.DataLabel, plot.DataLabelPosition, plot.InControlSymbol.PcntSize, gr)
                           End If
                         End If
                       End If
@@ -260,7 +260,7 @@ Partial Module ChartPresets
                           Case Else
                             plot.DataPointLabel.Text = .DataPointLabel
                         End Select
-                        AxisHelper.DrawPointLabel(symbolX, symbolY, plot.DataPointLabel, plot.DataPointLabelPosition, plot.InControlSymbol.PcntSize, gr)
+                        AxisHelper.DrawDataLabel(symbolX, symbolY, plot.DataPointLabel, plot.DataPointLabelPosition, plot.InControlSymbol.PcntSize, gr)
                       End If
                     End If
                   End If

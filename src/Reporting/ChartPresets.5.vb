@@ -37,7 +37,7 @@ Namespace Reporting
             Dim p As PlotLineIndex
 
             If PL.LineValLabs.Format.DecimalsAuto = True Then
-                Call AxisHelper.autoSigDigits(PL.Axis(0).Ref.Minimum, PL.Axis(0).Ref.Maximum, PL.LineValLabs.Format)
+                Call AxisHelper.SetAutoDecimals(PL.Axis(0).Ref.Minimum, PL.Axis(0).Ref.Maximum, PL.LineValLabs.Format)
                 ' Auto mode always shows at least one decimal, even when the range would allow
                 ' none.
                 If PL.LineValLabs.Format.NumDecimals = 0 Then PL.LineValLabs.Format.NumDecimals = 1

@@ -43,7 +43,7 @@ Namespace Reporting
 			' Initialize data values to zero 
 			pBarChart.PlotData.AllocateArrays()
 			' Set array for labels 
-			AxisHelper.InitializeAxisLabels(pBarChart.Axis, VBoxPlotIn.SPL.Labels)
+			AxisHelper.ApplyAxisLabels(pBarChart.Axis, VBoxPlotIn.SPL.Labels)
 
 			' Title and frame positions use fixed indices. Only the group and number axis roles in
 			' Meta swap with orientation.
@@ -408,7 +408,7 @@ Namespace Reporting
 					End Select
 					' The right-hand number axis gets the top of the left axis on the Individual
 					' scale, and the raw YTotal on the Cumulative scale.
-					AxisHelper.PrepareAxis(pBarChart.Axis(pBarChart.Meta.HiNum), M, YMax)
+					ForestPlotRenderer.MeasureAxisLabels(pBarChart.Axis(pBarChart.Meta.HiNum), M, YMax)
 					ForestPlotRenderer.MeasureAxisLabels(pBarChart.Axis(pBarChart.Meta.LowGroup), M, 0)
 					ForestPlotRenderer.MeasureAxisLabels(pBarChart.Axis(pBarChart.Meta.HighGroup), M, 0)
 

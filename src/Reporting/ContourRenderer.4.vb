@@ -290,7 +290,7 @@ Partial Module ContourRenderer
                                         .SolidColor = GetGradientColor(plot.GradientFill, normalizedValue)
                                         transparency = plot.GradientTransparency
                                     End If
-                                    AxisHelper.FillGradientCell(cellFill, cellX, cellY, cellWidth, cellHeight, transparency, g)
+                                    AxisHelper.DrawFillBox(cellFill, cellX, cellY, cellWidth, cellHeight, transparency, g)
 
                                 Next
                             Next

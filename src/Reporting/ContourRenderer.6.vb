@@ -228,7 +228,7 @@ Partial Module ContourRenderer
                     ' Automatic decimals are worked out from the z-axis range, because the label
                     ' shows a z level.
                     If labels.Format.DecimalsAuto Then
-                        Call AxisHelper.cf2e8f0998f3da77217df2b32b7519708(zAxis.Ref.Minimum, zAxis.Ref.Maximum, labels.Format)
+                        Call AxisHelper.SetAutoDecimals(zAxis.Ref.Minimum, zAxis.Ref.Maximum, labels.Format)
                     Else
                         labels.Format.NumDecimals = labels.Format.NumCustomDecimals
                     End If
@@ -295,7 +295,7 @@ Partial Module ContourRenderer
                     ' pixels.
                     textLine.ShiftV(0) = CInt(shiftV + offsetV)
                     textLine.ShiftH(0) = CInt(shiftH + offsetH)
-                    Call AxisHelper.c91edc023c8713eca30cfd74c62a08424(False, textLine, yAxis, xAxis, meta, gr)
+                    Call AxisHelper.DrawComment(False, textLine, yAxis, xAxis, meta, gr)
                 End If
             End With
         End If
@@ -355,7 +355,7 @@ Partial Module ContourRenderer
                         ' Each area is filled under the current clip and only then excluded. Later
                         ' groups therefore paint only outside the areas already filled, so the
                         ' loop order decides which fill shows where areas overlap.
-                        Call AxisHelper.c1085ef0b956d427e8181e3930777d000(0, 0, plot.ContourLines.Line.Group(.Kind).Fill, lastIndex, points, minMax, gr)
+                        Call AxisHelper.DrawFilledPolygon(0, 0, plot.ContourLines.Line.Group(.Kind).Fill, lastIndex, points, minMax, gr)
                         path = New Drawing2D.GraphicsPath(points, pointTypes)
                         clipRegion = New Region(path)
                         ' The exclusions stay on gr after this sub returns, so later drawing on gr

@@ -52,7 +52,7 @@ Partial Module ContourRenderer
                 gr.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
                 gr.TextRenderingHint = GlobalSettings.ResultPrecision
 
-                AxisHelper.AssignAxisLabels(plot.Axis, plotInput.SPL.Labels)
+                AxisHelper.ApplyAxisLabels(plot.Axis, plotInput.SPL.Labels)
 
                 ' The Z axis, contour value labels, legend values and gradient labels all copy the
                 ' same Z variable settings, so every Z number shares the same formatting source.

@@ -90,7 +90,7 @@ Partial Module CurveModels
         Graph.SmoothingMode = SmoothingMode.AntiAlias
         Graph.TextRenderingHint = GlobalSettings.ResultPrecision
 
-        Call AxisHelper.DefineAxes(SPT.Axis, SPIT.ScatterParms.Labels)
+        Call AxisHelper.ApplyAxisLabels(SPT.Axis, SPIT.ScatterParms.Labels)
         Call PlotFormFactory.SyncOppositeAxes(SPT.Axis(2), SPT.Axis(0))
         Call PlotFormFactory.SyncOppositeAxes(SPT.Axis(3), SPT.Axis(1))
         Call AxisScaling.LoadAxisParams(2, SPT.Axis(2))
@@ -1162,7 +1162,7 @@ Partial Module CurveModels
                     ' RegFill shares the regression line's run, so it fills under the same grid
                     ' points.
                     With SUB_Group.Runs(SPT.RegLine.ID).Entries(iGroup)
-                      Call AxisHelper.FillRegion(SPT.RegFill.FillDirection, .LineCount, .LineBaselines, _
+                      Call AxisHelper.FillToAxis(SPT.RegFill.FillDirection, .LineCount, .LineBaselines, _
                       .GlyphAdvances, AxisHelper.SelectFillFormat(iGroup, SPT.RegFill, SPT.RegLine.Line, SPT.Symbols), _
                       SPT.Meta, Graph)
                     End With
@@ -1242,7 +1242,7 @@ Partial Module CurveModels
                 For iGroup = 1 To SUB_Group.Runs(SPT.Loess.ID).Level
                   If SPT.GroupCount(iGroup) > 0 Then
                     With SUB_Group.Runs(SPT.Loess.ID).Entries(iGroup)
-                      Call AxisHelper.FillRegion(SPT.LoessFill.FillDirection, .LineCount, .LineBaselines, _
+                      Call AxisHelper.FillToAxis(SPT.LoessFill.FillDirection, .LineCount, .LineBaselines, _
                         .GlyphAdvances, AxisHelper.SelectFillFormat(iGroup, SPT.LoessFill, SPT.Loess.Line, SPT.Symbols), SPT.Meta, Graph)
                     End With
                   End If
@@ -1270,7 +1270,7 @@ Partial Module CurveModels
                 For iGroup = 1 To SUB_Group.Runs(SPT.Spline.ID).Level
                   If SPT.GroupCount(iGroup) > 0 Then
                     With SUB_Group.Runs(SPT.Spline.ID).Entries(iGroup)
-                      Call AxisHelper.FillRegion(SPT.SplineFill.FillDirection, .LineCount, .LineBaselines, _
+                      Call AxisHelper.FillToAxis(SPT.SplineFill.FillDirection, .LineCount, .LineBaselines, _
                        .GlyphAdvances, AxisHelper.SelectFillFormat(iGroup, SPT.SplineFill, SPT.Spline.Line, SPT.Symbols), SPT.Meta, Graph)
                     End With
                   End If
@@ -1300,7 +1300,7 @@ Partial Module CurveModels
                 For iGroup = 1 To SUB_Group.Runs(SPT.ConnLine.ID).Level
                   If SPT.GroupCount(iGroup) > 0 Then
                     With SUB_Group.Runs(SPT.ConnLine.ID).Entries(iGroup)
-                      Call AxisHelper.FillRegion(SPT.ConnFill.FillDirection, .LineCount, .LineBaselines, _
+                      Call AxisHelper.FillToAxis(SPT.ConnFill.FillDirection, .LineCount, .LineBaselines, _
                       .GlyphAdvances, AxisHelper.SelectFillFormat(iGroup, SPT.ConnFill, SPT.ConnLine.Line, SPT.Symbols), SPT.Meta, Graph)
                     End With
                   End If
@@ -1325,7 +1325,7 @@ Partial Module CurveModels
               Call PlotRenderer3.DrawTextLine(SPT.Meta.AxisLabelLoc(1), SPT.Meta.AxisLoc(2), SPT.Meta.AxisLoc(3), 1, SPT.Axis(1).Label, Graph)
             Case = 46
               For I = 1 To SPT.Labs.NumComments
-                Call AxisHelper.RotateTextCalcs(False, SPT.Labs.Comments(I), SPT.Axis(0), SPT.Axis(3), SPT.Meta, Graph)
+                Call AxisHelper.DrawComment(False, SPT.Labs.Comments(I), SPT.Axis(0), SPT.Axis(3), SPT.Meta, Graph)
               Next I
           End Select
 

@@ -771,7 +771,7 @@ Friend Module DendrogramRenderer
 
         '     Set axis labels to default string
         '
-        AxisHelper.AssignAxisLabels(Dendro.Axis, DenIn.SPL.Labels)
+        AxisHelper.ApplyAxisLabels(Dendro.Axis, DenIn.SPL.Labels)
         Dim iy As Integer = 2
         Dim i4 As Integer = 3
         Dim iZ As Integer = 0

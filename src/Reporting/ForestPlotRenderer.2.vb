@@ -20,7 +20,7 @@ Partial Module ForestPlotRenderer
         plot.MFName = plotIn.SPL.MetaFileName
         plot.Meta.InitializeAxes(plot.PlotData.Orientation)
         plot.PlotData.AllocateArrays()
-        AxisHelper.AssignAxisLabels(plot.Axis, plotIn.SPL.Labels)
+        AxisHelper.ApplyAxisLabels(plot.Axis, plotIn.SPL.Labels)
         Dim sideBottom As Integer = 3, xIndex As Integer, yIndex As Integer, sideTop As Integer = 2, metaImage As System.Drawing.Imaging.Metafile
         Dim points() As ForestPlotRenderer.ForestPlotArrayType
         Dim count As Integer, idx As Integer

@@ -63,7 +63,7 @@ Partial Module HistogramAxis
 				' Everything from label setup to y scaling is redone on the second pass, so any
 				' step added here must give the same result when run twice.
 				Do 'Go back here when scales change.
-					AxisHelper.InitAxisLabels(Histo.Axis, SC.ScatterParms.Labels)
+					AxisHelper.ApplyAxisLabels(Histo.Axis, SC.ScatterParms.Labels)
 					PlotFormFactory.SyncOppositeAxes(Histo.Axis(2), Histo.Axis(0))
 					PlotFormFactory.SyncOppositeAxes(Histo.Axis(3), Histo.Axis(1))
 					ApplyAxisParameters(2, Histo.Axis(2))

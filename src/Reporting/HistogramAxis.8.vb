@@ -191,16 +191,16 @@ Partial Module HistogramAxis
                                     Axs.Ref.MajorType = tempA
                                     HP.BinMidSkipType = tempB
                                 Case 0
-                                    Call AxisHelper.LReferencesFollowData(0.0#, Axs)
+                                    Call AxisHelper.SetMajorTicksAuto(0.0#, Axs)
                             End Select
                         Case 4, 5
                             ComputeBinTicks(Axs, HP)
                         Case 1
-                            Call AxisHelper.LReferencesMajorCount(0.0#, Axs)
+                            Call AxisHelper.SetMajorTicksByCount(0.0#, Axs)
                         Case 2
-                            Call AxisHelper.LReferencesMajorValue(0.0#, Axs)
+                            Call AxisHelper.SetMajorTicksByIncrement(0.0#, Axs)
                         Case 3
-                            Call AxisHelper.LReferencesMajorPoints(0.0#, Axs)
+                            Call AxisHelper.SetMajorTicksFromList(0.0#, Axs)
                     End Select
                     Select Case Axs.Ref.MinorType
                         ' When minor ticks are automatic, fewer major ticks get more minor ticks

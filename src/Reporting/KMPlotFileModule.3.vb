@@ -190,7 +190,7 @@ Partial Module KMPlotFileModule
                         'install censor tick marks
                         Call censorLines.Configure(_ObjectNumType.Group, _LineDirection.Vertical, 1, Drawing.Color.Black)
                         For group = 1 To plot.PD.NumGroups
-                            Call AxisHelper.SetTickmarkLine(group, plot.CensorTick, censorLines, lineStyle, plot.PlotLines(1).PlotLine.Line, 90.0!)
+                            Call AxisHelper.ConfigureTickGroup(group, plot.CensorTick, censorLines, lineStyle, plot.PlotLines(1).PlotLine.Line, 90.0!)
                         Next
                     End If
 

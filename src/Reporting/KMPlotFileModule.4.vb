@@ -278,7 +278,7 @@ Namespace Reporting
                 With Data.ExtraSymbols.Ref(i)
                     ' The symbol is drawn only when both Active and Valid are nonzero.
                     If .Active * .Valid <> 0 Then
-                        If AxisHelper.IsOnGraph(.LocationX, .LocationY, Data.Meta) Then
+                        If AxisHelper.IsPointInBounds(.LocationX, .LocationY, Data.Meta) Then
                             ' X positions come from axis 2 and Y positions from axis 0. Each is
                             ' unscaled from the axis scale first, then mapped to pixels.
                             PlotX = PlotFormFactory.UnscaleValue(CDbl(.LocationX), Data.Axis(2).Scale, Data.Axis(2).LogBaseId)

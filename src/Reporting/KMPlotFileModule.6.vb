@@ -94,7 +94,7 @@ Namespace Reporting
 
                                                         If xr(z) >= .X And xr(z) <= g(u).XYData(g(u).NumDataPoints).X Then
 
-                                                            If AxisHelper.YLogChk(xr(z), .Y, e.Meta) Then
+                                                            If AxisHelper.IsPointInBounds(xr(z), .Y, e.Meta) Then
 
                                                                 ' The three points form an L: up from the extended
                                                                 ' bottom edge at the reference time to the curve
@@ -186,7 +186,7 @@ Namespace Reporting
                                                         End Select
 
                                                         If m Then
-                                                            If AxisHelper.YLogChk(.X, xr(aa), e.Meta) Then
+                                                            If AxisHelper.IsPointInBounds(.X, xr(aa), e.Meta) Then
 
                                                                 ' The three points run from the extended left edge
                                                                 ' at the reference level to the matching point's X,
@@ -374,7 +374,7 @@ Namespace Reporting
 
 
                         'Draw Selected Text Line
-                        AxisHelper.SelectedTextLineDraw(d, u, m, n, o, r)
+                        AxisHelper.DrawComment(d, u, m, n, o, r)
 
                     End If
 

@@ -39,7 +39,7 @@ Namespace Reporting
                         ' Trimming makes each array's upper bound equal the number of kept points.
                         ReDim Preserve xValues(count), yValues(count)
                         fillFormat = AxisHelper.GetFillFormat(groupIndex, lineType.PlotLineShade, lineType.PlotLine.Line, baseLineType.PlotLine.Line)
-                        AxisHelper.FillUnderLine(lineType.PlotLineShade.FillDirection, count, xValues, yValues, fillFormat, meta, gr)
+                        AxisHelper.FillToAxis(lineType.PlotLineShade.FillDirection, count, xValues, yValues, fillFormat, meta, gr)
                     End If
                 Next groupIndex
                 ReDim xValues(0), yValues(0)
@@ -88,7 +88,7 @@ Namespace Reporting
                         ReDim Preserve upperX(upperCount), upperY(upperCount)
                         ReDim Preserve lowerX(lowerCount), lowerY(lowerCount)
                         fillFormat = AxisHelper.SelectFillFormat(groupIndex, lineType.CLShade, lineType.CLLine.Line, lineType.PlotLine.Line, baseLineType.PlotLine.Line)
-                        AxisHelper.FillBand(upperCount, lowerCount, upperX, upperY, lowerX, lowerY, fillFormat, meta, gr)
+                        AxisHelper.FillBetweenCurves(upperCount, lowerCount, upperX, upperY, lowerX, lowerY, fillFormat, meta, gr)
                     End If
                 Next groupIndex
                 ReDim upperX(0), lowerX(0), upperY(0), lowerY(0)

@@ -42,7 +42,7 @@ Namespace Reporting
                     ' Both X axes take the same display indexes.
                     plot.Axis(2).DisplayIndexes = plot.XDisplayIndexes
                     plot.Axis(3).DisplayIndexes = plot.XDisplayIndexes
-                    AxisHelper.AssignAxisLabels(plot.Axis, inData.SPL.Labels)
+                    AxisHelper.ApplyAxisLabels(plot.Axis, inData.SPL.Labels)
                     plot.YRefValsLabs.Format.VarNo = plot.Axis(3).Ref.Format.VarNo
                     plot.YRefValsLabs.Format.VarDataType = plot.Axis(3).Ref.Format.VarDataType
                     plot.YRefValsLabs.Format.VarValueLabel = plot.Axis(3).Ref.Format.VarValueLabel

@@ -87,7 +87,7 @@ Namespace Reporting
             '--------------------------------------------------------------------------
             'Fill Axis array with the labels to be used.  The labels may be changed
             'depending on orientation of the graph.
-            AxisHelper.SetupAxisCat(bp.Axis, inParms.SPL.Labels)
+            AxisHelper.ApplyAxisLabels(bp.Axis, inParms.SPL.Labels)
 
             ' Side numbers are fixed here for titles and layout: 0 left, 1 right, 2 top, 3 bottom.
             ' Vertical orientation puts the group axes on top and bottom and the value axes on
@@ -750,7 +750,7 @@ Namespace Reporting
 
 
                                 For commentIdx = 1 To bp.Labs.NumComments
-                                    AxisHelper.PutGraphicLabel(bp.Meta.Rotated, bp.Labs.Comments(commentIdx), bp.Axis(bp.Meta.LoVert), bp.Axis(bp.Meta.LoHort), bp.Meta, gr)
+                                    AxisHelper.DrawComment(bp.Meta.Rotated, bp.Labs.Comments(commentIdx), bp.Axis(bp.Meta.LoVert), bp.Axis(bp.Meta.LoHort), bp.Meta, gr)
                                 Next commentIdx
 
                             Case 21

@@ -75,7 +75,7 @@ Partial Module LegendDrawing
         ' label is drawn only when the point lies inside the plot area, edges included.
         If YPix >= HiHortPix And YPix <= LoHortPix Then
             If XPix >= LoVertPix And XPix <= HiVertPix Then
-                AxisHelper.CreateScatterDataLabel(XPix, YPix, BoxPlot.DataLabel, BoxPlot.DataLabelPosition, DG)
+                AxisHelper.DrawDataLabel(XPix, YPix, BoxPlot.DataLabel, BoxPlot.DataLabelPosition, DG)
             End If
         End If
     End Sub

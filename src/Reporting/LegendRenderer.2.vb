@@ -48,7 +48,7 @@ Namespace Reporting
 			Gr.PD.AllocateArrays()
 
 			''Set Axis values
-			AxisHelper.SetDefAxis(Gr.Axis, Dat.SPL.Labels)
+			AxisHelper.ApplyAxisLabels(Gr.Axis, Dat.SPL.Labels)
 
 			Dim I, J, M As Integer
 			Dim Side0, Side1, Side2, Side3 As Integer
@@ -663,7 +663,7 @@ Namespace Reporting
 
 							Case 20
 								For J = 1 To Gr.Labs.NumComments
-									Call AxisHelper.DrawAngleRef(Gr.Meta.Rotated, Gr.Labs.Comments(J), Gr.Axis(Gr.Meta.LoVert), Gr.Axis(Gr.Meta.LoHort), Gr.Meta, Gph)
+									Call AxisHelper.DrawComment(Gr.Meta.Rotated, Gr.Labs.Comments(J), Gr.Axis(Gr.Meta.LoVert), Gr.Axis(Gr.Meta.LoHort), Gr.Meta, Gph)
 								Next J
 							Case 21
 								If Gr.Legend.ShowLegend Then

@@ -405,7 +405,7 @@ Namespace Reporting
             ' counted as inside. DataLabel.Text is updated even when nothing is drawn.
             If X2 >= HiHortLoc And X2 <= LoHortLoc Then
                 If X1 >= LowVertLoc And X1 <= HiVertLoc Then
-                    Call AxisHelper.PlotScatDataLabel(X1, X2, ViolinPlot.DataLabel, CType(ViolinPlot.DataLabelPosition, Enums._LabelPositionScatter), g)
+                    Call AxisHelper.DrawDataLabel(X1, X2, ViolinPlot.DataLabel, CType(ViolinPlot.DataLabelPosition, Enums._LabelPositionScatter), g)
                 End If
             End If
 

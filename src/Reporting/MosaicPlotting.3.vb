@@ -24,7 +24,7 @@ Partial Module MosaicPlotting
 		Mos.PD.AllocateArrays()
 
 		'Initialize the axis parameters
-		AxisHelper.InitializeAxisParms(Mos.Axis, Inp.SPL.Labels)
+		AxisHelper.ApplyAxisLabels(Mos.Axis, Inp.SPL.Labels)
 
 		'Set the axes
 		Dim Rt As Integer = 2

@@ -38,7 +38,7 @@ Partial Module MosaicPlotting
         'initialize local ParmSets
         e.PD.AllocateArrays()
 
-        AxisHelper.InitializeAxisLabels(e.Axis, d.SPL.Labels)
+        AxisHelper.ApplyAxisLabels(e.Axis, d.SPL.Labels)
 
         ' These are fixed side indices from 0 to 3. They are used with AxisLoc, iExtend,
         ' AxisLabelLoc and the Title arrays.

@@ -145,9 +145,9 @@ Partial Module MosaicPlotting
                 GrpNo = e.MPD.iGroup(Looper1, Looper2, 0, 0)
                 Select Case e.MPD.LegendFactorNo
                     Case 1
-                        FillNo = AxisHelper.AutoFillSelect(Looper1, 100)
+                        FillNo = AxisHelper.CycleGroupIndex(Looper1, 100)
                     Case 2
-                        FillNo = AxisHelper.AutoFillSelect(Looper2, 100)
+                        FillNo = AxisHelper.CycleGroupIndex(Looper2, 100)
                 End Select
 
                 ' Width is reused here as the column's count. A zero count is replaced by 1, so an
@@ -206,7 +206,7 @@ Partial Module MosaicPlotting
                             e.DataLabelFormat.FixDecimals()
                             ' For example, 25 percent is passed as 0.25.
                             e.DataLabel.Text = ListSamples.FormatVariant(BarVal2 / 100, e.DataLabelFormat)
-                            AxisHelper.PositionTextBottom(e.Formtype, Total, 0.0!, Width, e.Meta.Rotated, e.DataLabel, e.DataLabelPosition, LocGroups.HMiddle, e.Axis(e.Meta.LoVert), e.Axis(e.Meta.LoHort), g)
+                            AxisHelper.DrawDataLabel(e.Formtype, Total, 0.0!, Width, e.Meta.Rotated, e.DataLabel, e.DataLabelPosition, LocGroups.HMiddle, e.Axis(e.Meta.LoVert), e.Axis(e.Meta.LoHort), g)
                         End If
                     End If
                 End If
@@ -452,11 +452,11 @@ Partial Module MosaicPlotting
                             ' Any LegendFactorNo other than 1, 2 or 3 leaves FillNo at its
                             ' previous value.
                             Case 1
-                                FillNo = AxisHelper.AutoFillSelect(Looper1, 100)
+                                FillNo = AxisHelper.CycleGroupIndex(Looper1, 100)
                             Case 2
-                                FillNo = AxisHelper.AutoFillSelect(Looper2, 100)
+                                FillNo = AxisHelper.CycleGroupIndex(Looper2, 100)
                             Case 3
-                                FillNo = AxisHelper.AutoFillSelect(Looper3, 100)
+                                FillNo = AxisHelper.CycleGroupIndex(Looper3, 100)
                         End Select
 
                         'draw the clusters
@@ -490,7 +490,7 @@ Partial Module MosaicPlotting
                                 ' TotalBarVal2 and BarVal1 are the piece's end and start
                                 ' percentages, in the same roles as Total and Width in the two-way
                                 ' label.
-                                Call AxisHelper.PositionTextInset(e.Formtype, TotalBarVal2, 0.0!, BarVal1, LocBoxCol, e.Meta.Rotated, e.DataLabel, e.DataLabelPosition, LocBoxCol.HMiddle, e.Axis(e.Meta.LoVert), e.Axis(e.Meta.LoHort), g)
+                                Call AxisHelper.DrawDataLabel(e.Formtype, TotalBarVal2, 0.0!, BarVal1, LocBoxCol, e.Meta.Rotated, e.DataLabel, e.DataLabelPosition, LocBoxCol.HMiddle, e.Axis(e.Meta.LoVert), e.Axis(e.Meta.LoHort), g)
                             End If
                         End If
 

@@ -252,13 +252,13 @@ Partial Module MosaicPlotting
                             ' previous cell, or 0 for the first one.
                             Select Case Mosaic.MPD.LegendFactorNo
                                 Case 1
-                                    ColorNum = AxisHelper.GetGroupColor(Grp1, 100)
+                                    ColorNum = AxisHelper.CycleGroupIndex(Grp1, 100)
                                 Case 2
-                                    ColorNum = AxisHelper.GetGroupColor(Grp2, 100)
+                                    ColorNum = AxisHelper.CycleGroupIndex(Grp2, 100)
                                 Case 3
-                                    ColorNum = AxisHelper.GetGroupColor(Grp3, 100)
+                                    ColorNum = AxisHelper.CycleGroupIndex(Grp3, 100)
                                 Case 4
-                                    ColorNum = AxisHelper.GetGroupColor(Grp4, 100)
+                                    ColorNum = AxisHelper.CycleGroupIndex(Grp4, 100)
                             End Select
 
                             ' Each call draws one layer only: pass 4 fills, pass 5 borders and
@@ -274,7 +274,7 @@ Partial Module MosaicPlotting
                                     If Mosaic.DataLabelFormat.DecimalsAuto Then
                                         ' Auto decimals are chosen for the 0-1 range, since every
                                         ' label is a fraction.
-                                        AxisHelper.SetNumberOfDecimals(0.0#, 1.0#, Mosaic.DataLabelFormat)
+                                        AxisHelper.SetAutoDecimals(0.0#, 1.0#, Mosaic.DataLabelFormat)
                                     Else
                                         Mosaic.DataLabelFormat.NumDecimals = Mosaic.DataLabelFormat.NumCustomDecimals
                                     End If

@@ -154,7 +154,7 @@ Namespace Reporting
                     Gr.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.AntiAlias
                     Gr.TextRenderingHint = CType(GlobalSettings.ResultPrecision, System.Drawing.Text.TextRenderingHint)
 
-                    AxisHelper.LoadAxisLabels(PL.Axis, SPIn.ScatterParms.Labels)
+                    AxisHelper.ApplyAxisLabels(PL.Axis, SPIn.ScatterParms.Labels)
 
                     SyncOppositeAxes(PL.Axis(2), PL.Axis(0))
                     SyncOppositeAxes(PL.Axis(3), PL.Axis(1))
@@ -1945,7 +1945,7 @@ Namespace Reporting
                                     For Grp = 1 To Curves.Runs(PL.CLIndFill.ID).Level
                                         If Accum(Grp).ColumnCount >= 2 Then
                                             With Curves.Runs(PL.CLIndFill.ID).Entries(Grp)
-                                                AxisHelper.FillBand(.LineCount, .LineBaselines, .GlyphAdvances, .GlyphOffsets,
+                                                AxisHelper.FillBetweenCurves(.LineCount, .LineBaselines, .GlyphAdvances, .GlyphOffsets,
                                                                     AxisHelper.SelectFillFormat(Grp, PL.CLIndFill, PL.CLInd.Line, PL.Symbols), PL.Meta, Gr)
                                             End With
                                         End If
@@ -1973,7 +1973,7 @@ Namespace Reporting
                                     For Grp = 1 To Curves.Runs(PL.CLMeanFill.ID).Level
                                         If Accum(Grp).ColumnCount >= 2 Then
                                             With Curves.Runs(PL.CLMeanFill.ID).Entries(Grp)
-                                                AxisHelper.FillBand(.LineCount, .LineBaselines, .GlyphAdvances, .GlyphOffsets,
+                                                AxisHelper.FillBetweenCurves(.LineCount, .LineBaselines, .GlyphAdvances, .GlyphOffsets,
                                                                     AxisHelper.SelectFillFormat(Grp, PL.CLMeanFill, PL.CLMean.Line, PL.Symbols), PL.Meta, Gr)
                                             End With
                                         End If
@@ -2000,7 +2000,7 @@ Namespace Reporting
                                 If PL.ConBandFill.Active <> 0 Then
                                     For Grp = 1 To Curves.Runs(PL.ConBandFill.ID).Level
                                         With Curves.Runs(PL.ConBandFill.ID).Entries(Grp)
-                                            AxisHelper.FillBand(.LineCount, .LineBaselines, .GlyphAdvances, .GlyphOffsets,
+                                            AxisHelper.FillBetweenCurves(.LineCount, .LineBaselines, .GlyphAdvances, .GlyphOffsets,
                                                                 AxisHelper.SelectFillFormat(Grp, PL.ConBandFill, PL.ConBand.Line, PL.Symbols), PL.Meta, Gr)
                                         End With
                                     Next Grp
@@ -2027,7 +2027,7 @@ Namespace Reporting
                                     With Curves.Runs(PL.ProbEllipse.ID)
                                         For Grp = 1 To .Level
                                             If Accum(Grp).ColumnCount >= 2 Then
-                                                AxisHelper.FillPolygon(.Entries(Grp).LineCount, .Entries(Grp).LineBaselines, .Entries(Grp).GlyphAdvances,
+                                                AxisHelper.DrawPolygonSet(.Entries(Grp).LineCount, .Entries(Grp).LineBaselines, .Entries(Grp).GlyphAdvances,
                                                                        AxisHelper.SelectFillFormat(Grp, PL.ProbEllipseFill, PL.ProbEllipse.Line, PL.Symbols), PL.Meta, Gr)
                                             End If
                                         Next Grp

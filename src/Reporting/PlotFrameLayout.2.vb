@@ -67,7 +67,7 @@ Partial Module PlotFrameLayout
 
 
 				'--- Initialize the axes data (e.g., label, linestyle)
-				AxisHelper.InitializeAxisLabels(plot.Axis, plotIn.SPL.Labels)
+				AxisHelper.ApplyAxisLabels(plot.Axis, plotIn.SPL.Labels)
 
 				'--- Arbitrarily set the reference line for the bottom and left axes.
 

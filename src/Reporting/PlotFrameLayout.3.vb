@@ -110,7 +110,7 @@ Partial Module PlotFrameLayout
                             ' setting.
                             ca = ListSamples.BuildDigitPattern(y + 1, 0)
                             x.Text = ListSamples.FormatNumberValue(ci, ca)
-                            AxisHelper.DrawLabel(ck, cl, x, [as], i)
+                            AxisHelper.DrawDataLabel(ck, cl, x, [as], i)
                         End If
                     End If
                 Next

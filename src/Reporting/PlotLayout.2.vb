@@ -152,7 +152,7 @@ Partial Module PlotLayout
                 g1.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.AntiAlias
                 g1.TextRenderingHint = GlobalSettings.ResultPrecision
 
-                AxisHelper.InitAxes(BA.Axis, BAIn.SpInParms.Labels)
+                AxisHelper.ApplyAxisLabels(BA.Axis, BAIn.SpInParms.Labels)
 
                 ' Set plot area
                 ' -------------
@@ -1378,7 +1378,7 @@ Partial Module PlotLayout
                                                             If BA.DataLabel.Font.Size < 1 Then
                                                                 BA.DataLabel.Font.Size = 1
                                                             End If
-                                                            AxisHelper.SymbolLabel(Xp, Yp, BA.DataLabel, BA.DataLabelPosition, g1)
+                                                            AxisHelper.DrawDataLabel(Xp, Yp, BA.DataLabel, BA.DataLabelPosition, g1)
                                                             BA.DataLabel.Color = SaveColor
                                                             BA.DataLabel.Font.Size = SaveSize
 
@@ -1386,7 +1386,7 @@ Partial Module PlotLayout
                                                             S2a = AxisHelper.FormatSymbol(.SpanStarts(r1), BA.Symbols)
                                                             SaveColor = BA.DataLabel.Color
                                                             BA.DataLabel.Color = PlotRenderer3.GetFillColor(S2a.Fill).ToArgb
-                                                            AxisHelper.SymbolLabel(Xp, Yp, BA.DataLabel, BA.DataLabelPosition, g1)
+                                                            AxisHelper.DrawDataLabel(Xp, Yp, BA.DataLabel, BA.DataLabelPosition, g1)
                                                             BA.DataLabel.Color = SaveColor
                                                         End If
                                                     ElseIf BA.DataLabelOverrideSize Then
@@ -1399,12 +1399,12 @@ Partial Module PlotLayout
                                                         If BA.DataLabel.Font.Size < 1 Then
                                                             BA.DataLabel.Font.Size = 1
                                                         End If
-                                                        AxisHelper.SymbolLabel(Xp, Yp, BA.DataLabel, BA.DataLabelPosition, g1)
+                                                        AxisHelper.DrawDataLabel(Xp, Yp, BA.DataLabel, BA.DataLabelPosition, g1)
                                                         BA.DataLabel.Font.Size = SaveSize
 
                                                     Else
                                                         ' Text is placed around the symbol
-                                                        AxisHelper.SymbolLabel(Xp, Yp, BA.DataLabel, BA.DataLabelPosition, g1)
+                                                        AxisHelper.DrawDataLabel(Xp, Yp, BA.DataLabel, BA.DataLabelPosition, g1)
                                                     End If
                                                 End If      ' data labels
                                             End If
@@ -1647,7 +1647,7 @@ Partial Module PlotLayout
                                 For k = 1 To Fits.Runs(BA.CLIndFill.ID).Level
                                     If GR(k).ColumnCount >= 2 Then
                                         With Fits.Runs(BA.CLIndFill.ID).Entries(k)
-                                            AxisHelper.FillPolyForm(.LineCount, .LineBaselines, .GlyphAdvances, .GlyphOffsets,
+                                            AxisHelper.FillBetweenCurves(.LineCount, .LineBaselines, .GlyphAdvances, .GlyphOffsets,
                                               AxisHelper.SelectFillFormat(k, BA.CLIndFill, BA.CLInd.Line, BA.Symbols), BA.Meta, g1)
                                         End With
                                     End If
@@ -1675,7 +1675,7 @@ Partial Module PlotLayout
                                 For k = 1 To Fits.Runs(BA.CLMeanFill.ID).Level
                                     If GR(k).ColumnCount >= 2 Then
                                         With Fits.Runs(BA.CLMeanFill.ID).Entries(k)
-                                            AxisHelper.FillPolyForm(.LineCount, .LineBaselines, .GlyphAdvances, .GlyphOffsets,
+                                            AxisHelper.FillBetweenCurves(.LineCount, .LineBaselines, .GlyphAdvances, .GlyphOffsets,
                                               AxisHelper.SelectFillFormat(k, BA.CLMeanFill, BA.CLMean.Line, BA.Symbols), BA.Meta, g1)
                                         End With
                                     End If
@@ -1702,7 +1702,7 @@ Partial Module PlotLayout
                             If BA.ConBandFill.Active Then
                                 For k = 1 To Fits.Runs(BA.ConBandFill.ID).Level
                                     With Fits.Runs(BA.ConBandFill.ID).Entries(k)
-                                        AxisHelper.FillPolyForm(.LineCount, .LineBaselines, .GlyphAdvances, .GlyphOffsets,
+                                        AxisHelper.FillBetweenCurves(.LineCount, .LineBaselines, .GlyphAdvances, .GlyphOffsets,
                                           AxisHelper.SelectFillFormat(k, BA.ConBandFill, BA.ConBand.Line, BA.Symbols), BA.Meta, g1)
                                     End With
                                 Next k
@@ -1928,7 +1928,7 @@ Partial Module PlotLayout
 
                         Case 46    ' section comments
                             For k = 1 To BA.Labs.NumComments
-                                AxisHelper.LabelFontLine2(False, BA.Labs.Comments(k), BA.Axis(0), BA.Axis(3), BA.Meta, g1)
+                                AxisHelper.DrawComment(False, BA.Labs.Comments(k), BA.Axis(0), BA.Axis(3), BA.Meta, g1)
                             Next k
 
                     End Select      ' L0 selected

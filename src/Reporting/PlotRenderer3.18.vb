@@ -209,10 +209,10 @@ Partial Module PlotRenderer3
             For GrpNum = 1 To GroupSize
                 ' Active is an Integer here, so any non-zero value counts as true, the same test
                 ' as Not Active = 0.
-                If U.DataTick(0).Active Then AxisHelper.ComputeDataTicks(GrpNum, U.DataTick(0), TopLineDataTicks, U.Axis(0).Line.Group(0), U.Symbols, 180)
-                If U.DataTick(1).Active Then AxisHelper.ComputeDataTicks(GrpNum, U.DataTick(1), BottomLineDataTicks, U.Axis(1).Line.Group(0), U.Symbols, 180)
-                If U.DataTick(2).Active Then AxisHelper.ComputeDataTicks(GrpNum, U.DataTick(2), RightLineDataTicks, U.Axis(2).Line.Group(0), U.Symbols, 90)
-                If U.DataTick(3).Active Then AxisHelper.ComputeDataTicks(GrpNum, U.DataTick(3), LeftLineDataTicks, U.Axis(3).Line.Group(0), U.Symbols, 90)
+                If U.DataTick(0).Active Then AxisHelper.ConfigureTickGroup(GrpNum, U.DataTick(0), TopLineDataTicks, U.Axis(0).Line.Group(0), U.Symbols, 180)
+                If U.DataTick(1).Active Then AxisHelper.ConfigureTickGroup(GrpNum, U.DataTick(1), BottomLineDataTicks, U.Axis(1).Line.Group(0), U.Symbols, 180)
+                If U.DataTick(2).Active Then AxisHelper.ConfigureTickGroup(GrpNum, U.DataTick(2), RightLineDataTicks, U.Axis(2).Line.Group(0), U.Symbols, 90)
+                If U.DataTick(3).Active Then AxisHelper.ConfigureTickGroup(GrpNum, U.DataTick(3), LeftLineDataTicks, U.Axis(3).Line.Group(0), U.Symbols, 90)
             Next GrpNum
         End If
 

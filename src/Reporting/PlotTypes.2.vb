@@ -119,7 +119,7 @@ Namespace Reporting
                     ' check its range.
                     gr.TextRenderingHint = CType(GlobalSettings.ResultPrecision, System.Drawing.Text.TextRenderingHint)
 
-                    AxisHelper.DefaultAxisSettings(plot.Axis, plotIn.SPL.Labels)
+                    AxisHelper.ApplyAxisLabels(plot.Axis, plotIn.SPL.Labels)
                     'Axis Transfer
                     PlotFormFactory.SyncOppositeAxes(plot.Axis(2), plot.Axis(0))
                     PlotFormFactory.SyncOppositeAxes(plot.Axis(3), plot.Axis(1))
@@ -1037,13 +1037,13 @@ Namespace Reporting
                                                             ' The result is never below 1.
                                                             plot.DataLabel.Font.Size = CInt(symbol.PcntSize / 100.0F * (radiusPct / 100.0) * plot.DataLabel.Font.Size)
                                                             If plot.DataLabel.Font.Size < 1 Then plot.DataLabel.Font.Size = 1
-                                                            AxisHelper.PrintSingleLabel(px, py, plot.DataLabel, CType(plot.DataLabelPosition, ZENDEZO.Enums._LabelPositionScatter), gr)
+                                                            AxisHelper.DrawDataLabel(px, py, plot.DataLabel, CType(plot.DataLabelPosition, ZENDEZO.Enums._LabelPositionScatter), gr)
                                                             plot.DataLabel.Color = savedColor : plot.DataLabel.Font.Size = savedSize
                                                         Else 'Override color
                                                             symbol = AxisHelper.FormatSymbol(k, plot.Symbols)
                                                             savedColor = plot.DataLabel.Color
                                                             plot.DataLabel.Color = PlotRenderer3.GetFillColor(symbol.Fill).ToArgb()
-                                                            AxisHelper.PrintSingleLabel(px, py, plot.DataLabel, CType(plot.DataLabelPosition, ZENDEZO.Enums._LabelPositionScatter), gr)
+                                                            AxisHelper.DrawDataLabel(px, py, plot.DataLabel, CType(plot.DataLabelPosition, ZENDEZO.Enums._LabelPositionScatter), gr)
                                                             plot.DataLabel.Color = savedColor
                                                         End If
                                                     ElseIf plot.DataLabelOverrideSize Then 'Override size
@@ -1051,10 +1051,10 @@ Namespace Reporting
                                                         savedSize = plot.DataLabel.Font.Size
                                                         plot.DataLabel.Font.Size = CInt(symbol.PcntSize / 100.0F * (radiusPct / 100.0) * plot.DataLabel.Font.Size)
                                                         If plot.DataLabel.Font.Size < 1 Then plot.DataLabel.Font.Size = 1
-                                                        AxisHelper.PrintSingleLabel(px, py, plot.DataLabel, CType(plot.DataLabelPosition, ZENDEZO.Enums._LabelPositionScatter), gr)
+                                                        AxisHelper.DrawDataLabel(px, py, plot.DataLabel, CType(plot.DataLabelPosition, ZENDEZO.Enums._LabelPositionScatter), gr)
                                                         plot.DataLabel.Font.Size = savedSize
                                                     Else
-                                                        AxisHelper.PrintSingleLabel(px, py, plot.DataLabel, CType(plot.DataLabelPosition, ZENDEZO.Enums._LabelPositionScatter), gr)
+                                                        AxisHelper.DrawDataLabel(px, py, plot.DataLabel, CType(plot.DataLabelPosition, ZENDEZO.Enums._LabelPositionScatter), gr)
                                                     End If
                                                 End If
                                             End If
@@ -1169,7 +1169,7 @@ Namespace Reporting
                                 For k As Integer = 1 To curves.Runs(plot.CLIndFill.ID).Level
                                     If groupStats(k).ColumnCount >= 2 Then
                                         With curves.Runs(plot.CLIndFill.ID).Entries(k)
-                                            AxisHelper.FillCLLinesPoints(.LineCount, .LineBaselines, .GlyphAdvances, .GlyphOffsets, AxisHelper.SelectFillFormat(k, plot.CLIndFill, plot.CLInd.Line, plot.Symbols), plot.Meta, gr)
+                                            AxisHelper.FillBetweenCurves(.LineCount, .LineBaselines, .GlyphAdvances, .GlyphOffsets, AxisHelper.SelectFillFormat(k, plot.CLIndFill, plot.CLInd.Line, plot.Symbols), plot.Meta, gr)
                                         End With
                                     End If
                                 Next
@@ -1201,7 +1201,7 @@ Namespace Reporting
                                 For k As Integer = 1 To curves.Runs(plot.CLMeanFill.ID).Level
                                     If groupStats(k).ColumnCount >= 2 Then
                                         With curves.Runs(plot.CLMeanFill.ID).Entries(k)
-                                            AxisHelper.FillCLLinesPoints(.LineCount, .LineBaselines, .GlyphAdvances, .GlyphOffsets, AxisHelper.SelectFillFormat(k, plot.CLMeanFill, plot.CLMean.Line, plot.Symbols), plot.Meta, gr)
+                                            AxisHelper.FillBetweenCurves(.LineCount, .LineBaselines, .GlyphAdvances, .GlyphOffsets, AxisHelper.SelectFillFormat(k, plot.CLMeanFill, plot.CLMean.Line, plot.Symbols), plot.Meta, gr)
                                         End With
                                     End If
                                 Next
@@ -1211,7 +1211,7 @@ Namespace Reporting
                                 For k As Integer = 1 To curves.Runs(plot.DemingCLMeanFill.ID).Level
                                     If groupStats(k).ColumnCount >= 2 Then
                                         With curves.Runs(plot.DemingCLMeanFill.ID).Entries(k)
-                                            AxisHelper.FillCLLinesPoints(.LineCount, .LineBaselines, .GlyphAdvances, .GlyphOffsets, AxisHelper.SelectFillFormat(k, plot.DemingCLMeanFill, plot.DemingCLMeanLine.Line, plot.Symbols), plot.Meta, gr)
+                                            AxisHelper.FillBetweenCurves(.LineCount, .LineBaselines, .GlyphAdvances, .GlyphOffsets, AxisHelper.SelectFillFormat(k, plot.DemingCLMeanFill, plot.DemingCLMeanLine.Line, plot.Symbols), plot.Meta, gr)
                                         End With
                                     End If
                                 Next
@@ -1231,7 +1231,7 @@ Namespace Reporting
                                 If plot.ConBandFill.Active = 0 Then Continue For
                                 For k As Integer = 1 To curves.Runs(plot.ConBandFill.ID).Level
                                     With curves.Runs(plot.ConBandFill.ID).Entries(k)
-                                        AxisHelper.FillCLLinesPoints(.LineCount, .LineBaselines, .GlyphAdvances, .GlyphOffsets, AxisHelper.SelectFillFormat(k, plot.ConBandFill, plot.ConBand.Line, plot.Symbols), plot.Meta, gr)
+                                        AxisHelper.FillBetweenCurves(.LineCount, .LineBaselines, .GlyphAdvances, .GlyphOffsets, AxisHelper.SelectFillFormat(k, plot.ConBandFill, plot.ConBand.Line, plot.Symbols), plot.Meta, gr)
                                     End With
                                 Next
                                 If worker.CancellationPending Then Exit Sub
@@ -1254,7 +1254,7 @@ Namespace Reporting
                                 With curves.Runs(plot.ProbEllipse.ID)
                                     For k As Integer = 1 To .Level
                                         If groupStats(k).ColumnCount >= 2 Then
-                                            AxisHelper.FillPolygonPoints(.Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, plot.ProbEllipseFill, plot.ProbEllipse.Line, plot.Symbols), plot.Meta, gr)
+                                            AxisHelper.DrawPolygonSet(.Entries(k).LineCount, .Entries(k).LineBaselines, .Entries(k).GlyphAdvances, AxisHelper.SelectFillFormat(k, plot.ProbEllipseFill, plot.ProbEllipse.Line, plot.Symbols), plot.Meta, gr)
                                         End If
                                     Next
                                 End With
@@ -1415,7 +1415,7 @@ Namespace Reporting
                                 PlotRenderer3.DrawTextLine(plot.Meta.AxisLabelLoc(1), plot.Meta.AxisLoc(2), plot.Meta.AxisLoc(3), 1, plot.Axis(1).Label, gr)
                             Case 46 'Comments
                                 For k As Integer = 1 To plot.Labs.NumComments
-                                    AxisHelper.PrintText(False, plot.Labs.Comments(k), plot.Axis(0), plot.Axis(3), plot.Meta, gr)
+                                    AxisHelper.DrawComment(False, plot.Labs.Comments(k), plot.Axis(0), plot.Axis(3), plot.Meta, gr)
                                 Next
                         End Select
                     Next

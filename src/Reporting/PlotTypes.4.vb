@@ -272,18 +272,18 @@ Namespace Reporting
                 ' NumGroups is at least 1 here, so this loop always runs at least once.
                 For GroupLoop = 1 To NumGroups
                     If PlotDef.DataTick(0).Active <> 0 Then
-                        AxisHelper.SetGroupLineStyle(GroupLoop, PlotDef.DataTick(0), TickLine0, PlotDef.Axis(0).Line.Group(0), PlotDef.Symbols, 180.0F)
+                        AxisHelper.ConfigureTickGroup(GroupLoop, PlotDef.DataTick(0), TickLine0, PlotDef.Axis(0).Line.Group(0), PlotDef.Symbols, 180.0F)
                     End If
                     '
                     If PlotDef.DataTick(1).Active <> 0 Then
-                        AxisHelper.SetGroupLineStyle(GroupLoop, PlotDef.DataTick(1), TickLine1, PlotDef.Axis(1).Line.Group(0), PlotDef.Symbols, 180.0F)
+                        AxisHelper.ConfigureTickGroup(GroupLoop, PlotDef.DataTick(1), TickLine1, PlotDef.Axis(1).Line.Group(0), PlotDef.Symbols, 180.0F)
                     End If
                     '
                     If PlotDef.DataTick(2).Active <> 0 Then
-                        AxisHelper.SetGroupLineStyle(GroupLoop, PlotDef.DataTick(2), TickLine2, PlotDef.Axis(2).Line.Group(0), PlotDef.Symbols, 90.0F)
+                        AxisHelper.ConfigureTickGroup(GroupLoop, PlotDef.DataTick(2), TickLine2, PlotDef.Axis(2).Line.Group(0), PlotDef.Symbols, 90.0F)
                     End If
                     If PlotDef.DataTick(3).Active <> 0 Then
-                        AxisHelper.SetGroupLineStyle(GroupLoop, PlotDef.DataTick(3), TickLine3, PlotDef.Axis(3).Line.Group(0), PlotDef.Symbols, 90.0F)
+                        AxisHelper.ConfigureTickGroup(GroupLoop, PlotDef.DataTick(3), TickLine3, PlotDef.Axis(3).Line.Group(0), PlotDef.Symbols, 90.0F)
                     End If
                 Next
             End If

@@ -117,7 +117,7 @@ Using A2 As System.Drawing.Imaging.Metafile = PlotFormFactory.CreateMetafile(Ros
         g.TextRenderingHint = GlobalSettings.ResultPrecision
 
         'Assign the values for the axis
-        AxisHelper.SetRoseAxisLabels(RosePlotOut.Axis, RosePlot.SPL.Labels)
+        AxisHelper.ApplyAxisLabels(RosePlotOut.Axis, RosePlot.SPL.Labels)
 
         ' Magnitude and reference-circle labels take their variable format from axis 3. The copy
         ' is made after SetRoseAxisLabels so it sees that call's result.

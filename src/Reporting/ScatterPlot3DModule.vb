@@ -1488,7 +1488,7 @@ Module ScatterPlot3DModule
       Dim X2(,), XX2(,), XY2(,) As Double
       Dim Beta(), Y2() As Double
 
-      AxisHelper.ScaleAxisLabel(plt3dType.Axis, plt3dData.Params.Labels)
+      AxisHelper.ApplyAxisLabels(plt3dType.Axis, plt3dData.Params.Labels)
 
       PlotFormFactory.SyncOppositeAxes(plt3dType.Axis(3), plt3dType.Axis(0))
       PlotFormFactory.SyncOppositeAxes(plt3dType.Axis(2), plt3dType.Axis(1))

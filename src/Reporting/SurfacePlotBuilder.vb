@@ -999,7 +999,7 @@ Namespace Reporting
             If PathHelper.IsEmptyName(d.PlotParams.MetaFileName) <> 0 Then PathHelper.RemoveExtension(d.PlotParams.MetaFileName)
             e.MFName = d.PlotParams.MetaFileName
 
-            AxisHelper.ChangeAxisLabels(e.Axis, d.PlotParams.Labels)
+            AxisHelper.ApplyAxisLabels(e.Axis, d.PlotParams.Labels)
 
             ' The secondary axes are aligned with their primaries before the axis parameters are
             ' loaded.
@@ -1602,7 +1602,7 @@ Namespace Reporting
             Dim G As New NumberFormatStructure
             Dim j As Int32 = d.NumRefs
             Dim r() As Double = CType(d.RefValue.Clone, Double())
-            AxisHelper.EvaluateScaleFormats(j, r, G)
+            AxisHelper.SetAutoDecimals(j, r, G)
             G.NumFormatCategory = _NumFormatCategory.Number
             G.BuildFormatStrings()
             Return G.OutNumberFormatString

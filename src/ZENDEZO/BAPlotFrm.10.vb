@@ -258,7 +258,7 @@ Partial Public NotInheritable Class BAPlotFrm
         ' The reset order is: plot type defaults, then variable labels onto the axes, then
         ' min/max, then controls refreshed from _plot.
         _plot.ApplyPlotType(_plotInType.SpInParms.PlotSubType, _plotInType.SpInParms.Agreement)
-        AxisHelper.SetVariableInfo(_plot.Axis, _plotInType.SpInParms.Labels)
+        AxisHelper.ApplyAxisLabels(_plot.Axis, _plotInType.SpInParms.Labels)
         DefaultMinMax()
         ' _loadingFlag is 1 only while InitializeControls runs.
         _loadingFlag = 1

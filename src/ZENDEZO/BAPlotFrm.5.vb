@@ -134,7 +134,7 @@ Partial Public NotInheritable Class BAPlotFrm
             ButtonSlot31.Visible = True
             GetButton86.Text = "Click to discontinue the Input columns"
         End If
-        AxisHelper.SetAxisLabels(_plot.Axis, _plotInType.SpInParms.Labels)
+        AxisHelper.ApplyAxisLabels(_plot.Axis, _plotInType.SpInParms.Labels)
 
         ' This follows the slot button, so it must come after the branch that sets that button's
         ' visibility.

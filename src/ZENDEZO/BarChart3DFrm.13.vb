@@ -24,19 +24,19 @@ Partial Public NotInheritable Class BarChart3DFrm
     Friend Sub LoadLayoutValues()
 
         ' 3D
-        BindSpinBox(DepthSpinBox, CInt(Chart.Layout3D.Depth))
+        BindSpinBox(DepthSpinBox, CInt(Chart.Layout3D.Minimum))
         ' CInt rounds fractional values half to even, so 2.5 becomes 2.
-        BindSpinBox(WidthSpinBox, CInt(Chart.Layout3D.Width))
-        BindSpinBox(HeightSpinBox, CInt(Chart.Layout3D.Height))
+        BindSpinBox(WidthSpinBox, CInt(Chart.Layout3D.Maximum))
+        BindSpinBox(HeightSpinBox, CInt(Chart.Layout3D.Mean))
 
-        BindSpinBox(SpinBoxControl05, CInt(Chart.Layout3D.ElevationAngle))
-        BindSpinBox(SpinBoxControl06, CInt(Chart.Layout3D.PerspectiveAngle))
+        BindSpinBox(SpinBoxControl05, CInt(Chart.Layout3D.Height))
+        BindSpinBox(SpinBoxControl06, CInt(Chart.Layout3D.Median))
 
-        BindCheckBox(CheckBoxControl05, Chart.Layout3D.Limit2DLook)
+        BindCheckBox(CheckBoxControl05, Chart.Layout3D.Decision)
 
-        BindSpinBox(SpinBoxControl08, CInt(Chart.Layout3D.BarWidth))
-        BindSpinBox(SpinBoxControl09, CInt(Chart.Layout3D.GroupDistance))
-        BindSpinBox(SpinBoxControl07, CInt(Chart.Layout3D.RotationAngle))
+        BindSpinBox(SpinBoxControl08, CInt(Chart.Layout3D.Scale))
+        BindSpinBox(SpinBoxControl09, CInt(Chart.Layout3D.Gap))
+        BindSpinBox(SpinBoxControl07, CInt(Chart.Layout3D.Depth))
 
         ' The radios must be set before UpdateControlStates, which reads their Checked state.
         InitializeDisplayRadios()

@@ -74,7 +74,7 @@ Partial Public NotInheritable Class BarChart3DFrm
                 GetActionButton().Text = StringTable.ReadString(76494)
         End Select
 
-        AxisHelper.SetAxisLabels(Chart.Axis, BoxPlotData.SPL.Labels)
+        AxisHelper.ApplyAxisLabels(Chart.Axis, BoxPlotData.SPL.Labels)
 
         LoadLabels()
         GatherButtons()

@@ -279,7 +279,7 @@ Partial Public NotInheritable Class BarChart3DFrm
 			Case CheckBoxControl05.Name
 				' Auto-rotate has no single settings control to enable. UpdateControlStates
 				' re-evaluates the dependent controls instead.
-				PlotRenderer3.SetFlagFromCheckBox(CheckBoxControl05, Chart.Layout3D.AutoRotate)
+				PlotRenderer3.SetFlagFromCheckBox(CheckBoxControl05, Chart.Layout3D.Decision)
 				UpdateControlStates()
 			Case Slot14.Name
 				' One box per fill strip, indexes 0 to 2, each enabling its own settings panel.

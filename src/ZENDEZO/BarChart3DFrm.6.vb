@@ -230,58 +230,58 @@ Partial Public NotInheritable Class BarChart3DFrm
                 r = GetFontButton()
                 ' The first argument and the axis's Line and Tick objects are passed on each call.
                 ' The trailing 0 is used for axes 0 and 1, and 1 for axes 2 to 4.
-                AxisHelper.LineFormUsed(0, r, Chart.Axis(0).Line, Chart.Axis(0).TickMajor, StringTable.ReadString(77458), 0, FormType)
+                AxisHelper.EditTickmarks(0, r, Chart.Axis(0).Line, Chart.Axis(0).TickMajor, StringTable.ReadString(77458), 0, FormType)
                 SetFontButton(CType(r, ButtonNC))
 
             Case GetCancelButton().Name
                 ActiveTopicId = 202
                 r = GetCancelButton()
-                AxisHelper.LineFormUsed(0, r, Chart.Axis(0).Line, Chart.Axis(0).TickMinor, StringTable.ReadString(77537), 0, FormType)
+                AxisHelper.EditTickmarks(0, r, Chart.Axis(0).Line, Chart.Axis(0).TickMinor, StringTable.ReadString(77537), 0, FormType)
                 SetCancelButton(CType(r, ButtonNC))
 
             Case GetColorButton().Name
                 ActiveTopicId = 203
                 r = GetColorButton()
-                AxisHelper.LineFormUsed(0, r, Chart.Axis(1).Line, Chart.Axis(1).TickMajor, StringTable.ReadString(77616), 0, FormType)
+                AxisHelper.EditTickmarks(0, r, Chart.Axis(1).Line, Chart.Axis(1).TickMajor, StringTable.ReadString(77616), 0, FormType)
                 SetColorButton(CType(r, ButtonNC))
 
             Case GetOkButton().Name
                 ActiveTopicId = 204
                 r = GetOkButton()
-                AxisHelper.LineFormUsed(0, r, Chart.Axis(1).Line, Chart.Axis(1).TickMinor, StringTable.ReadString(77695), 0, FormType)
+                AxisHelper.EditTickmarks(0, r, Chart.Axis(1).Line, Chart.Axis(1).TickMinor, StringTable.ReadString(77695), 0, FormType)
                 SetOkButton(CType(r, ButtonNC))
 
             Case GetButton1().Name
                 ActiveTopicId = 205
                 r = GetButton1()
-                AxisHelper.LineFormUsed(0, r, Chart.Axis(3).Line, Chart.Axis(3).TickMajor, StringTable.ReadString(77774) & LabelTexts(7) & StringTable.ReadString(77789), 1, FormType)
+                AxisHelper.EditTickmarks(0, r, Chart.Axis(3).Line, Chart.Axis(3).TickMajor, StringTable.ReadString(77774) & LabelTexts(7) & StringTable.ReadString(77789), 1, FormType)
                 SetButton1(CType(r, ButtonNC))
 
             Case GetButton22().Name
                 ActiveTopicId = 207
                 r = GetButton22()
-                AxisHelper.LineFormUsed(0, r, Chart.Axis(2).Line, Chart.Axis(2).TickMajor, StringTable.ReadString(77810) & LabelTexts(7) & StringTable.ReadString(77789), 1, FormType)
+                AxisHelper.EditTickmarks(0, r, Chart.Axis(2).Line, Chart.Axis(2).TickMajor, StringTable.ReadString(77810) & LabelTexts(7) & StringTable.ReadString(77789), 1, FormType)
                 SetButton22(CType(r, ButtonNC))
 
             Case GetSlot39().Name
                 ActiveTopicId = 225
                 r = GetSlot39()
-                AxisHelper.LineFormUsed(0, r, Chart.Axis(4).Line, Chart.Axis(4).TickMajor, StringTable.ReadString(76731) & LabelTexts(8) & StringTable.ReadString(77825), 1, FormType)
+                AxisHelper.EditTickmarks(0, r, Chart.Axis(4).Line, Chart.Axis(4).TickMajor, StringTable.ReadString(76731) & LabelTexts(8) & StringTable.ReadString(77825), 1, FormType)
                 SetSlot39(CType(r, ButtonNC))
 
             Case GetResetButton().Name
                 ActiveTopicId = 209
-                AxisHelper.FormatVarUsed(StringTable.ReadString(77858), Chart.Axis(0).Ref.Format, FormType)
+                AxisHelper.EditNumberFormat(StringTable.ReadString(77858), Chart.Axis(0).Ref.Format, FormType)
 
             Case GetExportButton().Name
                 ActiveTopicId = 210
-                AxisHelper.FormatVarUsed(StringTable.ReadString(77927), Chart.Axis(1).Ref.Format, FormType)
+                AxisHelper.EditNumberFormat(StringTable.ReadString(77927), Chart.Axis(1).Ref.Format, FormType)
 
             ' Both buttons open the same dialog. It covers axes 0 and 1 together along with their
             ' major and minor flags.
             Case GetBrowseButton().Name, GetApplyButton().Name
                 ActiveTopicId = 218
-                AxisHelper.LogScale(Chart.Axis(0), Chart.Axis(1), _axis01MajorEnabled, _axis01MinorEnabled, StringTable.ReadString(77994), FormType, False)
+                AxisHelper.EditAxisGrids(Chart.Axis(0), Chart.Axis(1), _axis01MajorEnabled, _axis01MinorEnabled, StringTable.ReadString(77994), FormType, False)
 
 #End Region
 

@@ -125,21 +125,21 @@ If _eventsWired Then
 		Case GetSlot30().Name
 			Chart.FillStrip(2).FillFormat.Transparency = Convert.ToInt32(GetSlot30().Value)
 		Case GetDepthSpinBox().Name 'Layout3D
-			Chart.Layout3D.Aspect1 = Convert.ToDouble(GetDepthSpinBox().Value)
+			Chart.Layout3D.Minimum = Convert.ToDouble(GetDepthSpinBox().Value)
 		Case GetWidthSpinBox().Name
-			Chart.Layout3D.Aspect2 = Convert.ToDouble(GetWidthSpinBox().Value)
+			Chart.Layout3D.Maximum = Convert.ToDouble(GetWidthSpinBox().Value)
 		Case GetHeightSpinBox().Name
-			Chart.Layout3D.Depth = Convert.ToDouble(GetHeightSpinBox().Value)
+			Chart.Layout3D.Mean = Convert.ToDouble(GetHeightSpinBox().Value)
 		Case SpinBoxControl05.Name
-			Chart.Layout3D.Size = Convert.ToDouble(SpinBoxControl05.Value)
+			Chart.Layout3D.Height = Convert.ToDouble(SpinBoxControl05.Value)
 		Case SpinBoxControl06.Name
-			Chart.Layout3D.ScaleX = Convert.ToDouble(SpinBoxControl06.Value)
+			Chart.Layout3D.Median = Convert.ToDouble(SpinBoxControl06.Value)
 		Case SpinBoxControl08.Name
-			Chart.Layout3D.ScaleY = Convert.ToDouble(SpinBoxControl08.Value)
+			Chart.Layout3D.Scale = Convert.ToDouble(SpinBoxControl08.Value)
 		Case SpinBoxControl09.Name
-			Chart.Layout3D.ScaleZ = Convert.ToDouble(SpinBoxControl09.Value)
+			Chart.Layout3D.Gap = Convert.ToDouble(SpinBoxControl09.Value)
 		Case SpinBoxControl07.Name
-			Chart.Layout3D.Distance = Convert.ToDouble(SpinBoxControl07.Value)
+			Chart.Layout3D.Depth = Convert.ToDouble(SpinBoxControl07.Value)
 
 		Case GetSpinBox12().Name
 			Chart.ReferenceValueFillTransparency = Convert.ToInt32(GetSpinBox12().Value)

@@ -241,7 +241,7 @@ Partial Public NotInheritable Class BarChart3DFrm
 
         ' The axes get their scales from the box-plot labels before the settings are copied into
         ' the controls.
-        AxisHelper.AddScalesToAxisArray(Chart.Axis, BoxPlotData.SPL.Labels)
+        AxisHelper.ApplyAxisLabels(Chart.Axis, BoxPlotData.SPL.Labels)
 
         LoadStage = 1
         BindSettingsToControls()

@@ -292,7 +292,7 @@ Partial Public NotInheritable Class BarChartFrm
         Chart.InitializeForm(FormType)
 
         ' Update Axis Spec Structure
-        AxisHelper.FrameAllAxis(Chart.Axis, BoxPlot.SPL.Labels)
+        AxisHelper.ApplyAxisLabels(Chart.Axis, BoxPlot.SPL.Labels)
 
         ' _isLoading is 1 only while BindControls pushes Chart values into the controls. It goes
         ' back to 0 before the redraw.

@@ -78,7 +78,7 @@ Partial Public NotInheritable Class BarChartFrm
                 SaveButton.Text = StringTable.ReadString(47361)
         End Select
         ' This runs after every case, so labels exist whatever init type was used.
-        AxisHelper.CheckAxis(Chart.Axis, BoxPlot.SPL.Labels)      'Make sure all the Labels have been setup !!!
+        AxisHelper.ApplyAxisLabels(Chart.Axis, BoxPlot.SPL.Labels)      'Make sure all the Labels have been setup !!!
 
         InitializeButtonTexts()
         ReparentTabControls()

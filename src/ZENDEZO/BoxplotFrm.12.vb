@@ -223,7 +223,7 @@ Partial Public NotInheritable Class BoxPlotFrm
       Call _boxPlot.Configure(CurrentFormType, Me.CurrentDataInputType)
       ' Axis labels are taken from the input data after Configure, so the controls load the
       ' rebuilt axes.
-      Call AxisHelper.ExtractAxisLabels(_boxPlot.Axis, InputData.SPL.Labels)
+      Call AxisHelper.ApplyAxisLabels(_boxPlot.Axis, InputData.SPL.Labels)
       ' The phase is held at 1 while settings are copied into the controls, so error bar changes
       ' do not align controls part way through. It is reset to 0 before the redraw.
       Me._errBarPhase = 1

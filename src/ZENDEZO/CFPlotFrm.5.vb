@@ -76,7 +76,7 @@ Partial Public NotInheritable Class CFPlotFrm
                 OrangeButtonSlot17.Visible = True
                 ActionButton2.Text = StringTable.ReadString(44165)
         End Select
-		AxisHelper.SwitchToLabels(_scatterPlot.Axis, _plotInput.ScatterParms.Labels)
+		AxisHelper.ApplyAxisLabels(_scatterPlot.Axis, _plotInput.ScatterParms.Labels)
 		' The X-axis heading follows OrangeButtonSlot17, which each init branch sets first.
 		XAxisHeadingLine.Visible = OrangeButtonSlot17.Visible
 		_currentLabel = StringTable.ReadString(47414)

@@ -259,7 +259,7 @@ Partial Public NotInheritable Class ContourPlotFrm
         ContourPlot.SetDefaults()
         ' Titles are re-added after SetDefaults, because reversing the two calls would let the
         ' reset overwrite them.
-        Call Reporting.AxisHelper.AddTitles(ContourPlot.Axis, PlotInput.SPL.Labels)
+        Call Reporting.AxisHelper.ApplyAxisLabels(ContourPlot.Axis, PlotInput.SPL.Labels)
         ' _loadPhase is 1 only while InitializeContourControls refills the controls from
         ' ContourPlot, and is back to 0 before the redraw.
         _loadPhase = 1

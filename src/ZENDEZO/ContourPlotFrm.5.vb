@@ -84,7 +84,7 @@ Partial Public NotInheritable Class ContourPlotFrm
         End Select
 
         'Set the axis labels from their prior values.
-        AxisHelper.GetContourAxis(ContourPlot.Axis, PlotInput.SPL.Labels)
+        AxisHelper.ApplyAxisLabels(ContourPlot.Axis, PlotInput.SPL.Labels)
 
         InitializeLabels()
 

@@ -373,13 +373,13 @@ Partial Class ContourPlotFrm
             Case GetButton1().Name, GetButton52().Name
                 OperationCode = 217
                 textname = StringTable.ReadString(51398)
-                Call AxisHelper.EditAxisScale(ContourPlot.Axis(2), ContourPlot.Axis(3), _majorTicksAxis23, _minorTicksAxis23, textname, FormType, False)
+                Call AxisHelper.EditAxisGrids(ContourPlot.Axis(2), ContourPlot.Axis(3), _majorTicksAxis23, _minorTicksAxis23, textname, FormType, False)
             ' Both buttons open the one scale editor for axes 0 and 1, together with their shared
             ' tick arrays.
             Case GetButton2().Name, GetButtonA().Name
                 OperationCode = 218
                 textname = StringTable.ReadString(51463)
-                Call AxisHelper.EditAxisScale(ContourPlot.Axis(0), ContourPlot.Axis(1), _majorTicksAxis01, _minorTicksAxis01, textname, FormType, False)
+                Call AxisHelper.EditAxisGrids(ContourPlot.Axis(0), ContourPlot.Axis(1), _majorTicksAxis01, _minorTicksAxis01, textname, FormType, False)
             Case Button43.Name
                 OperationCode = 219
                 textname = StringTable.ReadString(51528)

@@ -242,7 +242,7 @@ Partial Public NotInheritable Class DblDendroFrm
 		_dendroStructure.SetDefaults()
 		' Axis structures are resized to DendroInput.SPL.Labels after SetDefaults and before the
 		' controls are reloaded from them.
-		AxisHelper.ResizeStructures(_dendroStructure.Axis, DendroInput.SPL.Labels)
+		AxisHelper.ApplyAxisLabels(_dendroStructure.Axis, DendroInput.SPL.Labels)
 		' _lineIndex is 1 only while LoadControlStates runs. OpenFileClick uses the same bracket.
 		_lineIndex = 1
 		LoadControlStates()

@@ -91,7 +91,7 @@ Partial Public NotInheritable Class DblDendroFrm
         ' there.
         _dendroStructure.VarScaleType = VarScaleType
         _dendroStructure.RowScaleType = RowScaleType
-        AxisHelper.InitialAxisStr(_dendroStructure.Axis, DendroInput.SPL.Labels)
+        AxisHelper.ApplyAxisLabels(_dendroStructure.Axis, DendroInput.SPL.Labels)
 
         ' Must follow the Select, which decides ButtonOrange2 visibility per init type.
         HeadingLine09.Visible = ButtonOrange2.Visible

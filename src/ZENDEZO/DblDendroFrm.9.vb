@@ -541,11 +541,11 @@ Partial Public NotInheritable Class DblDendroFrm
                     ' Axes 2 and 3 are edited as a pair with _dendroLeafCount and
                     ' _minorAxis23Used. Axes 0 and 1 (below) are paired with _clusterCount and
                     ' _minorAxis01Used.
-                    AxisHelper.EditAxisRanges(_dendroStructure.Axis(2), _dendroStructure.Axis(3), _dendroLeafCount, _minorAxis23Used, StringTable.ReadString(151591), _formType, False)
+                    AxisHelper.EditAxisGrids(_dendroStructure.Axis(2), _dendroStructure.Axis(3), _dendroLeafCount, _minorAxis23Used, StringTable.ReadString(151591), _formType, False)
                 ' Either of these two buttons opens the same range editor.
                 Case GetButton042().Name, GetButtonNC2().Name
                     _dataCount = 218
-                    AxisHelper.EditAxisRanges(_dendroStructure.Axis(0), _dendroStructure.Axis(1), _clusterCount, _minorAxis01Used, StringTable.ReadString(151670), _formType, False)
+                    AxisHelper.EditAxisGrids(_dendroStructure.Axis(0), _dendroStructure.Axis(1), _clusterCount, _minorAxis01Used, StringTable.ReadString(151670), _formType, False)
                 ' The Cancel and OK branches open the same dialog on Meta and differ only in the
                 ' code stored. Both still lead to a redraw.
                 Case CancelButton.Name

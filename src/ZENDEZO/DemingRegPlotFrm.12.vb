@@ -244,7 +244,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
         ' Defaults are applied before the labels are converted, so the input's labels replace the
         ' default labels rather than the other way round.
         Plot.ApplyDefaults((_plotInput.SPL.PlotSubType), _plotInput.SPL.Agreement)
-        Reporting.AxisHelper.VBLabelsToTXLabels(Plot.Axis, _plotInput.SPL.Labels)
+        Reporting.AxisHelper.ApplyAxisLabels(Plot.Axis, _plotInput.SPL.Labels)
         ApplyPlotSubTypeLayout()
         ' _loadingDepth is 1 only while the controls are refilled. It is back at 0 before the plot
         ' is redrawn.

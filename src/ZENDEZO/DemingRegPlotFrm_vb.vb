@@ -227,7 +227,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 
     End Select
 
-    AxisHelper.SetFromSPL(Plot.Axis, _
+    AxisHelper.ApplyAxisLabels(Plot.Axis, _
                           _plotInput.SPL.Labels)
 
     ' Must follow the Select, which sets OrangeButton01 visibility for each init type.

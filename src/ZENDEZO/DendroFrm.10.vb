@@ -135,7 +135,7 @@ Partial Public NotInheritable Class DendroFrm
         ' Defaults are applied and the scale control rebuilt from DendroInput's labels before the
         ' controls are refreshed, so the controls show the reset values.
         Call _dendro.SetDefaults()
-        AxisHelper.SetupScaleControl(_dendro.Axis, DendroInput.SPL.Labels)
+        AxisHelper.ApplyAxisLabels(_dendro.Axis, DendroInput.SPL.Labels)
         ' _dendroIndex3 is 1 only while InitializeDendroControls runs and is put back to 0
         ' afterwards; OnOpenFileClick uses the same bracket.
         _dendroIndex3 = 1

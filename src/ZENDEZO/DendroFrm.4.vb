@@ -138,7 +138,7 @@ Partial Public NotInheritable Class DendroFrm
         End Select
 
 
-        AxisHelper.DoCollection(_dendro.Axis, DendroInput.SPL.Labels)
+        AxisHelper.ApplyAxisLabels(_dendro.Axis, DendroInput.SPL.Labels)
 
 
         ' Must run after the Select Case, which sets ButtonOrange01's visibility for each mode.

@@ -227,22 +227,22 @@ Namespace ZENDEZO
 
                     Case ButtonNc11.Name
                         _chartIndex = 201
-                        AxisHelper.EditTickmark(0, ButtonNc11, _dendro.Axis(0).Line, _dendro.Axis(0).TickMajor, "", 0, FormType)
+                        AxisHelper.EditTickmarks(0, ButtonNc11, _dendro.Axis(0).Line, _dendro.Axis(0).TickMajor, "", 0, FormType)
                     Case ButtonNc12.Name
                         _chartIndex = 202
-                        AxisHelper.EditTickmark(0, ButtonNc12, _dendro.Axis(0).Line, _dendro.Axis(0).TickMinor, "", 0, FormType)
+                        AxisHelper.EditTickmarks(0, ButtonNc12, _dendro.Axis(0).Line, _dendro.Axis(0).TickMinor, "", 0, FormType)
                     Case NcButton02.Name
                         _chartIndex = 203
-                        AxisHelper.EditTickmark(0, NcButton02, _dendro.Axis(1).Line, _dendro.Axis(1).TickMajor, "", 0, FormType)
+                        AxisHelper.EditTickmarks(0, NcButton02, _dendro.Axis(1).Line, _dendro.Axis(1).TickMajor, "", 0, FormType)
                     Case Button18.Name
                         _chartIndex = 204
-                        AxisHelper.EditTickmark(0, Button18, _dendro.Axis(1).Line, _dendro.Axis(1).TickMinor, "", 0, FormType)
+                        AxisHelper.EditTickmarks(0, Button18, _dendro.Axis(1).Line, _dendro.Axis(1).TickMinor, "", 0, FormType)
                     Case ButtonNc10.Name
                         _chartIndex = 205
-                        AxisHelper.EditTickmark(0, ButtonNc10, _dendro.Axis(2).Line, _dendro.Axis(2).TickMajor, "", 1, FormType)
+                        AxisHelper.EditTickmarks(0, ButtonNc10, _dendro.Axis(2).Line, _dendro.Axis(2).TickMajor, "", 1, FormType)
                     Case NcButton03.Name
                         _chartIndex = 207
-                        AxisHelper.EditTickmark(0, NcButton03, _dendro.Axis(3).Line, _dendro.Axis(3).TickMajor, "", 1, FormType)
+                        AxisHelper.EditTickmarks(0, NcButton03, _dendro.Axis(3).Line, _dendro.Axis(3).TickMajor, "", 1, FormType)
 
                     ' Opens the number-format editor for the reference format of axis 0. OkButton
                     ' below does the same for axis 1.
@@ -257,7 +257,7 @@ Namespace ZENDEZO
                     ' and _dendroCount5.
                     Case ButtonSlot01.Name, ButtonSlot04.Name  'reset the axis (and reference) limits
                         _chartIndex = 218
-                        AxisHelper.ResetAxisLimits(_dendro.Axis(0), _dendro.Axis(1), _dendroCount3, _dendroCount5, "", FormType, False)
+                        AxisHelper.EditAxisGrids(_dendro.Axis(0), _dendro.Axis(1), _dendroCount3, _dendroCount5, "", FormType, False)
                     Case ButtonSlot03.Name
                         _chartIndex = 219
                         ' This and ButtonSlot02 open the same dialog on _dendro.Meta; only the

@@ -464,7 +464,7 @@ Partial Class ForestPlotFrm
                 ' Both buttons open the same scaling editor, which covers axes 0 and 1 together.
                 Case (ButtonName = GetButtonSlot1().Name OrElse ButtonName = ButtonSlot4.Name)
                     _activeItemCode = 218
-                    AxisHelper.EditAxisScaling(PlotStructure.Axis(0), PlotStructure.Axis(1), _majorTicksOn01, _dataOffset, StringTable.ReadString(88320), FormKind, False)
+                    AxisHelper.EditAxisGrids(PlotStructure.Axis(0), PlotStructure.Axis(1), _majorTicksOn01, _dataOffset, StringTable.ReadString(88320), FormKind, False)
 
                 ' This and the next case open the same dialog with the same arguments. Only
                 ' _activeItemCode differs.

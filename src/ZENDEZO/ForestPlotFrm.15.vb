@@ -255,7 +255,7 @@ Partial Public NotInheritable Class ForestPlotFrm
         ' Resets PlotStructure for this form kind and reapplies axis labels from the input before
         ' the panels are refilled.
         PlotStructure.Initialize(FormKind)
-        AxisHelper.SetAxisLabels(PlotStructure.Axis, PlotInput.SPL.Labels)
+        AxisHelper.ApplyAxisLabels(PlotStructure.Axis, PlotInput.SPL.Labels)
 
         ' _loadingState is 1 only while the panels are filled from PlotStructure, marking those
         ' control changes as programmatic.

@@ -296,7 +296,7 @@ Namespace ZENDEZO
 
             ' This runs after the Select, so PlotStructure has been set up on every init path
             ' before the axes are read.
-            AxisHelper.SetupAxisVariables(PlotStructure.Axis, PlotInput.SPL.Labels)
+            AxisHelper.ApplyAxisLabels(PlotStructure.Axis, PlotInput.SPL.Labels)
 
 
             ' The heading follows the initialize button: shown for Blank and FromOutsideWithData,

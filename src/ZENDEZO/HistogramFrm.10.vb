@@ -136,7 +136,7 @@ Partial Public NotInheritable Class HistogramFrm
 
         ' Defaults are applied before the axis info is read, so GetAxisInfo sees the reset axis.
         _histogram.ApplyDefaults(PlotMode, ScatterPlot.ScatterParms.PlotSubType)
-        Reporting.AxisHelper.GetAxisInfo(_histogram.Axis, ScatterPlot.ScatterParms.Labels)
+        Reporting.AxisHelper.ApplyAxisLabels(_histogram.Axis, ScatterPlot.ScatterParms.Labels)
 
         ' _intSetting25 is 1 only while InitializeComponent runs; if that call throws, it stays at
         ' 1.

@@ -247,7 +247,7 @@ Partial Public NotInheritable Class KMPlotFrm
         Me.Plot.ApplyDefaults()
 
         'Changes numbers for coordinates
-        AxisHelper.CheckMinMax(Me.Plot.Axis, Me.PlotInput.SPL.Labels)
+        AxisHelper.ApplyAxisLabels(Me.Plot.Axis, Me.PlotInput.SPL.Labels)
 
         ' IsLoading stays at 1 while the controls are refilled from the model and goes back to 0
         ' afterwards. No Try block guards this, so an exception in InitializePlotOptions leaves it

@@ -59,7 +59,7 @@ Partial Public NotInheritable Class KMPlotFrm
                 ApplyButton.Text = StringTable.ReadString(47361)
         End Select
 
-        AxisHelper.SetAxisLabels(Plot.Axis, PlotInput.SPL.Labels)
+        AxisHelper.ApplyAxisLabels(Plot.Axis, PlotInput.SPL.Labels)
         LoadLocalizedTexts()
         MoveControlsToTabs()
         StyleMapper.AttachHoverHandlers(Me, StyleMapper.ControlPosition.Primary)

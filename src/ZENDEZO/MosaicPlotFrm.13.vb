@@ -228,7 +228,7 @@ Namespace ZENDEZO
 
 
       ' Labels are taken after ApplyDefaults, so the defaults do not overwrite them.
-      Reporting.AxisHelper.TakeLabels(MosaicPlot.Axis, InStructure.SPL.Labels)
+      Reporting.AxisHelper.ApplyAxisLabels(MosaicPlot.Axis, InStructure.SPL.Labels)
 
 
       ' _frameCount is 1 only while InitializeControls runs and returns to 0 afterwards.

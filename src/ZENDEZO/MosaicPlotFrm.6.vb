@@ -81,7 +81,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
             GetFirstButton.Text = Reporting.StringTable.ReadString(47361)
         End Select
 
-        Reporting.AxisHelper.SetHelpAxis(MosaicPlot.Axis, InStructure.SPL.Labels)
+        Reporting.AxisHelper.ApplyAxisLabels(MosaicPlot.Axis, InStructure.SPL.Labels)
 
         InitializeTexts()
         ArrangeControls()

@@ -231,35 +231,35 @@ Partial Public NotInheritable Class MosaicPlotFrm
 					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & symbolTitleIndex.ToString() & StringTable.ReadString(50403), MosaicPlot.Legend.SymbolLabels(symbolTitleIndex).Title, FormKind)
 				Case Button482.Name
 					_currentActionCode = 201
-					AxisHelper.ShowTickmarkDialog(0, Button482, MosaicPlot.Axis(0).Line, MosaicPlot.Axis(0).TickMajor, StringTable.ReadString(87801), 0, FormKind)
+					AxisHelper.EditTickmarks(0, Button482, MosaicPlot.Axis(0).Line, MosaicPlot.Axis(0).TickMajor, StringTable.ReadString(87801), 0, FormKind)
 				Case Button34.Name
 					_currentActionCode = 202
-					AxisHelper.ShowTickmarkDialog(0, Button34, MosaicPlot.Axis(0).Line, MosaicPlot.Axis(0).TickMinor, StringTable.ReadString(87872), 0, FormKind)
+					AxisHelper.EditTickmarks(0, Button34, MosaicPlot.Axis(0).Line, MosaicPlot.Axis(0).TickMinor, StringTable.ReadString(87872), 0, FormKind)
 				Case Button50.Name
 					_currentActionCode = 203
-					AxisHelper.ShowTickmarkDialog(0, Button50, MosaicPlot.Axis(1).Line, MosaicPlot.Axis(1).TickMajor, StringTable.ReadString(87943), 0, FormKind)
+					AxisHelper.EditTickmarks(0, Button50, MosaicPlot.Axis(1).Line, MosaicPlot.Axis(1).TickMajor, StringTable.ReadString(87943), 0, FormKind)
 				Case Button362.Name
 					_currentActionCode = 204
-					AxisHelper.ShowTickmarkDialog(0, Button362, MosaicPlot.Axis(1).Line, MosaicPlot.Axis(1).TickMinor, StringTable.ReadString(88014), 0, FormKind)
+					AxisHelper.EditTickmarks(0, Button362, MosaicPlot.Axis(1).Line, MosaicPlot.Axis(1).TickMinor, StringTable.ReadString(88014), 0, FormKind)
 				Case Button84.Name
 					_currentActionCode = 205
-					AxisHelper.ShowTickmarkDialog(0, Button84, MosaicPlot.Axis(2).Line, MosaicPlot.Axis(2).TickMajor, StringTable.ReadString(88085), 1, FormKind)
+					AxisHelper.EditTickmarks(0, Button84, MosaicPlot.Axis(2).Line, MosaicPlot.Axis(2).TickMajor, StringTable.ReadString(88085), 1, FormKind)
 				Case Button82.Name
 					_currentActionCode = 207
-					AxisHelper.ShowTickmarkDialog(0, Button82, MosaicPlot.Axis(3).Line, MosaicPlot.Axis(3).TickMajor, StringTable.ReadString(88140), 1, FormKind)
+					AxisHelper.EditTickmarks(0, Button82, MosaicPlot.Axis(3).Line, MosaicPlot.Axis(3).TickMajor, StringTable.ReadString(88140), 1, FormKind)
 				Case Button56.Name
 					_currentActionCode = 209
-					AxisHelper.ShowNumberFormatDialog(StringTable.ReadString(88195), MosaicPlot.Axis(0).Ref.Format, FormKind)
+					AxisHelper.EditNumberFormat(StringTable.ReadString(88195), MosaicPlot.Axis(0).Ref.Format, FormKind)
 				Case Button68.Name
 					_currentActionCode = 210
-					AxisHelper.ShowNumberFormatDialog(StringTable.ReadString(88240), MosaicPlot.Axis(1).Ref.Format, FormKind)
+					AxisHelper.EditNumberFormat(StringTable.ReadString(88240), MosaicPlot.Axis(1).Ref.Format, FormKind)
 				Case RunButton.Name
 					_currentActionCode = 211
-					AxisHelper.ShowNumberFormatDialog(StringTable.ReadString(88285), MosaicPlot.DataLabelFormat, FormKind)
+					AxisHelper.EditNumberFormat(StringTable.ReadString(88285), MosaicPlot.DataLabelFormat, FormKind)
 				' Both buttons open the same range dialog for axes 0 and 1 under one action code.
 				Case Button52.Name, Button382.Name
 					_currentActionCode = 218
-					AxisHelper.ShowAxisRangeDialog(MosaicPlot.Axis(0), MosaicPlot.Axis(1), _plotStage, _columnIndex, StringTable.ReadString(88320), FormKind, False)
+					AxisHelper.EditAxisGrids(MosaicPlot.Axis(0), MosaicPlot.Axis(1), _plotStage, _columnIndex, StringTable.ReadString(88320), FormKind, False)
 				Case Button4.Name
 					_currentActionCode = 219
 					PlotFormFactory.ShowAxisExtendDialog(MosaicPlot.Meta, StringTable.ReadString(51528), FormKind)

@@ -90,7 +90,7 @@ Namespace ZENDEZO
                     Me.HelpButton.Text = StringTable.ReadString(47361)
 
             End Select
-            Call AxisHelper.ApplyLabels(_barChart.Axis, BoxPlot.SPL.Labels)
+            Call AxisHelper.ApplyAxisLabels(_barChart.Axis, BoxPlot.SPL.Labels)
 
             Me.FooterLine.Visible = Me.ButtonOrange2.Visible
 

@@ -185,33 +185,33 @@ Partial Public NotInheritable Class ParetoFrm
                 AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & Numb.ToString() & StringTable.ReadString(50403), _barChart.Legend.SymbolLabels(Numb).Title, CInt(FormKind))
             Case Button072.Name : CurrentStep = 201
                 Dim O As Integer = 0
-                AxisHelper.EditLine(O, Button072, _barChart.Axis(0).Line, _barChart.Axis(0).TickMajor, StringTable.ReadString(87801), 0, CInt(FormKind))
+                AxisHelper.EditTickmarks(O, Button072, _barChart.Axis(0).Line, _barChart.Axis(0).TickMajor, StringTable.ReadString(87801), 0, CInt(FormKind))
             Case Button08.Name : CurrentStep = 202
                 Dim O As Integer = 0
-                AxisHelper.EditLine(O, Button08, _barChart.Axis(0).Line, _barChart.Axis(0).TickMinor, StringTable.ReadString(87872), 0, CInt(FormKind))
+                AxisHelper.EditTickmarks(O, Button08, _barChart.Axis(0).Line, _barChart.Axis(0).TickMinor, StringTable.ReadString(87872), 0, CInt(FormKind))
             Case Button19.Name : CurrentStep = 203
                 Dim O As Integer = 0
-                AxisHelper.EditLine(O, Button19, _barChart.Axis(1).Line, _barChart.Axis(1).TickMajor, StringTable.ReadString(87943), 0, CInt(FormKind))
+                AxisHelper.EditTickmarks(O, Button19, _barChart.Axis(1).Line, _barChart.Axis(1).TickMajor, StringTable.ReadString(87943), 0, CInt(FormKind))
             Case Button18.Name : CurrentStep = 204
                 Dim O As Integer = 0
-                AxisHelper.EditLine(O, Button18, _barChart.Axis(1).Line, _barChart.Axis(1).TickMinor, StringTable.ReadString(88014), 0, CInt(FormKind))
+                AxisHelper.EditTickmarks(O, Button18, _barChart.Axis(1).Line, _barChart.Axis(1).TickMinor, StringTable.ReadString(88014), 0, CInt(FormKind))
             Case Button062.Name : CurrentStep = 205
                 Dim O As Integer = 0
-                AxisHelper.EditLine(O, Button062, _barChart.Axis(2).Line, _barChart.Axis(2).TickMajor, StringTable.ReadString(88085), 1, CInt(FormKind))
+                AxisHelper.EditTickmarks(O, Button062, _barChart.Axis(2).Line, _barChart.Axis(2).TickMajor, StringTable.ReadString(88085), 1, CInt(FormKind))
             Case Button20.Name : CurrentStep = 207
                 Dim O As Integer = 0
-                AxisHelper.EditLine(O, Button20, _barChart.Axis(3).Line, _barChart.Axis(3).TickMajor, StringTable.ReadString(88140), 1, CInt(FormKind))
+                AxisHelper.EditTickmarks(O, Button20, _barChart.Axis(3).Line, _barChart.Axis(3).TickMajor, StringTable.ReadString(88140), 1, CInt(FormKind))
             Case ButtonNC6.Name : CurrentStep = 209
-                AxisHelper.EditFormat(StringTable.ReadString(88195), _barChart.Axis(0).Ref.Format, CInt(FormKind))
+                AxisHelper.EditNumberFormat(StringTable.ReadString(88195), _barChart.Axis(0).Ref.Format, CInt(FormKind))
             Case ButtonNC5.Name : CurrentStep = 210
-                AxisHelper.EditFormat(StringTable.ReadString(88240), _barChart.Axis(1).Ref.Format, CInt(FormKind))
+                AxisHelper.EditNumberFormat(StringTable.ReadString(88240), _barChart.Axis(1).Ref.Format, CInt(FormKind))
             Case ButtonNC8.Name : CurrentStep = 211
-                AxisHelper.EditFormat(StringTable.ReadString(88285), _barChart.DataLabelFormat, CInt(FormKind))
+                AxisHelper.EditNumberFormat(StringTable.ReadString(88285), _barChart.DataLabelFormat, CInt(FormKind))
             Case ButtonNC7.Name : CurrentStep = 212
-                AxisHelper.EditFormat(StringTable.ReadString(298275), _barChart.DataLabelFormatPct, CInt(FormKind))
+                AxisHelper.EditNumberFormat(StringTable.ReadString(298275), _barChart.DataLabelFormatPct, CInt(FormKind))
             ' Both buttons open the same scale editor for axes 0 and 1 together.
             Case Button012.Name, Button043.Name : CurrentStep = 218
-                AxisHelper.EditScale(_barChart.Axis(0), _barChart.Axis(1), _hasMajorElementsAxes01, _hasMinorElementsAxes01, StringTable.ReadString(88320), CInt(FormKind), False)
+                AxisHelper.EditAxisGrids(_barChart.Axis(0), _barChart.Axis(1), _hasMajorElementsAxes01, _hasMinorElementsAxes01, StringTable.ReadString(88320), CInt(FormKind), False)
 
             Case Button03.Name : CurrentStep = 219
                 ' Button03 and Button023 open the same dialog but record different steps.

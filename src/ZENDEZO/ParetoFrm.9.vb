@@ -183,7 +183,7 @@ Partial Public NotInheritable Class ParetoFrm
         ' The order is reset to defaults for this form kind, then label the axes from BoxPlot,
         ' then reload the controls.
         _barChart.ResetToDefaults(FormKind)
-        AxisHelper.Format_Labels(_barChart.Axis, BoxPlot.SPL.Labels)
+        AxisHelper.ApplyAxisLabels(_barChart.Axis, BoxPlot.SPL.Labels)
         ' The flag is 1 only for the duration of LoadChartSettings and is reset to 0 straight
         ' after; keep the set and the reset paired around the call.
         _intValue16 = 1

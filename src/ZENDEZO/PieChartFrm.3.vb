@@ -65,7 +65,7 @@ Partial Public NotInheritable Class PieChartFrm
 
         End Select
 
-        AxisHelper.AddAxisLabels(_pieChart.Axis, ChartInput.SpInParms.Labels)
+        AxisHelper.ApplyAxisLabels(_pieChart.Axis, ChartInput.SpInParms.Labels)
 
         ' The heading follows the orange button, so it is hidden only in delay-load mode. If no
         ' case matched, the button keeps its previous visibility.

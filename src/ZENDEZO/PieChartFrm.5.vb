@@ -267,52 +267,52 @@ Namespace ZENDEZO
                     Case Button113.Name
                         _currentCode = 201
                         Btn = Button113
-                        AxisHelper.EditTickmark(0, Btn, _pieChart.Axis(0).Line, _pieChart.Axis(0).TickMajor, StringTable.ReadString(50646), 0, _dialogMode)
+                        AxisHelper.EditTickmarks(0, Btn, _pieChart.Axis(0).Line, _pieChart.Axis(0).TickMajor, StringTable.ReadString(50646), 0, _dialogMode)
                         Button112 = DirectCast(Btn, ButtonNC)
                     Case Button12.Name
                         _currentCode = 202
                         Btn = Button12
-                        AxisHelper.EditTickmark(0, Btn, _pieChart.Axis(0).Line, _pieChart.Axis(0).TickMinor, StringTable.ReadString(50695), 0, _dialogMode)
+                        AxisHelper.EditTickmarks(0, Btn, _pieChart.Axis(0).Line, _pieChart.Axis(0).TickMinor, StringTable.ReadString(50695), 0, _dialogMode)
                         Button122 = DirectCast(Btn, ButtonNC)
                     Case Button5.Name
                         _currentCode = 203
                         Btn = Button5
-                        AxisHelper.EditTickmark(0, Btn, _pieChart.Axis(1).Line, _pieChart.Axis(1).TickMajor, StringTable.ReadString(50744), 0, _dialogMode)
+                        AxisHelper.EditTickmarks(0, Btn, _pieChart.Axis(1).Line, _pieChart.Axis(1).TickMajor, StringTable.ReadString(50744), 0, _dialogMode)
                         Button5 = DirectCast(Btn, ButtonNC)
                     Case Button4.Name
                         _currentCode = 204
                         Btn = Button4
-                        AxisHelper.EditTickmark(0, Btn, _pieChart.Axis(1).Line, _pieChart.Axis(1).TickMinor, StringTable.ReadString(50795), 0, _dialogMode)
+                        AxisHelper.EditTickmarks(0, Btn, _pieChart.Axis(1).Line, _pieChart.Axis(1).TickMinor, StringTable.ReadString(50795), 0, _dialogMode)
                         Button4 = DirectCast(Btn, ButtonNC)
                     Case Button10.Name
                         _currentCode = 205
                         Btn = Button10
-                        AxisHelper.EditTickmark(0, Btn, _pieChart.Axis(2).Line, _pieChart.Axis(2).TickMajor, StringTable.ReadString(50846), 1, _dialogMode)
+                        AxisHelper.EditTickmarks(0, Btn, _pieChart.Axis(2).Line, _pieChart.Axis(2).TickMajor, StringTable.ReadString(50846), 1, _dialogMode)
                         Button10 = DirectCast(Btn, ButtonNC)
                     Case Button093.Name
                         _currentCode = 206
                         Btn = Button093
-                        AxisHelper.EditTickmark(0, Btn, _pieChart.Axis(2).Line, _pieChart.Axis(2).TickMinor, StringTable.ReadString(50893), 1, _dialogMode)
+                        AxisHelper.EditTickmarks(0, Btn, _pieChart.Axis(2).Line, _pieChart.Axis(2).TickMinor, StringTable.ReadString(50893), 1, _dialogMode)
                         Button09 = DirectCast(Btn, ButtonNC)
                     Case Button7.Name
                         _currentCode = 207
                         Btn = Button7
-                        AxisHelper.EditTickmark(0, Btn, _pieChart.Axis(3).Line, _pieChart.Axis(3).TickMajor, StringTable.ReadString(50940), 1, _dialogMode)
+                        AxisHelper.EditTickmarks(0, Btn, _pieChart.Axis(3).Line, _pieChart.Axis(3).TickMajor, StringTable.ReadString(50940), 1, _dialogMode)
                         Button7 = DirectCast(Btn, ButtonNC)
                     Case Button62.Name
                         _currentCode = 208
                         Btn = Button62
-                        AxisHelper.EditTickmark(0, Btn, _pieChart.Axis(3).Line, _pieChart.Axis(3).TickMinor, StringTable.ReadString(50993), 1, _dialogMode)
+                        AxisHelper.EditTickmarks(0, Btn, _pieChart.Axis(3).Line, _pieChart.Axis(3).TickMinor, StringTable.ReadString(50993), 1, _dialogMode)
                         Button6 = DirectCast(Btn, ButtonNC)
                     ' Either of two buttons opens the same dialog for axes 2 and 3. The next Case
                     ' does the same for axes 0 and 1.
                     Case ButtonNC82.Name, Button01.Name
                         'Horizontal and Vertical Axis Value Position
                         _currentCode = 217
-                        AxisHelper.EditAxisNumberPosition(_pieChart.Axis(2), _pieChart.Axis(3), _majorAxis23Flag, _minorAxis23Flag, StringTable.ReadString(51398), _dialogMode, False)
+                        AxisHelper.EditAxisGrids(_pieChart.Axis(2), _pieChart.Axis(3), _majorAxis23Flag, _minorAxis23Flag, StringTable.ReadString(51398), _dialogMode, False)
                     Case ButtonNC84.Name, Button02.Name
                         _currentCode = 218
-                        AxisHelper.EditAxisNumberPosition(_pieChart.Axis(0), _pieChart.Axis(1), _majorAxis01Flag, _minorAxis01Flag, StringTable.ReadString(51463), _dialogMode, False)
+                        AxisHelper.EditAxisGrids(_pieChart.Axis(0), _pieChart.Axis(1), _majorAxis01Flag, _minorAxis01Flag, StringTable.ReadString(51463), _dialogMode, False)
                     ' Both buttons open the same extend dialog on _pieChart.Meta; only the
                     ' recorded code differs.
                     Case ButtonNC90.Name

@@ -289,7 +289,7 @@ Namespace ZENDEZO
       ' Labels from ChartInput are applied after the defaults, so the reset chart keeps them.
       _pieChart.SetDefaults()
 
-      Call AxisHelper.AssignLabels(_pieChart.Axis, ChartInput.SpInParms.Labels)
+      Call AxisHelper.ApplyAxisLabels(_pieChart.Axis, ChartInput.SpInParms.Labels)
 
       ' _loadPhase is 1 only while InitializeComponent rebuilds the controls after a reset.
       _loadPhase = 1

@@ -241,7 +241,7 @@ Partial Public NotInheritable Class ProbPlotFrm
         ' Reset rebuilds _probPlot from defaults for the current plot subtype, then reapplies axis
         ' fonts from the input labels.
         Call _probPlot.Initialize(_inputData.SPL.PlotSubType)
-        Call AxisHelper.SetAxisFont(_probPlot.Axis, _inputData.SPL.Labels)
+        Call AxisHelper.ApplyAxisLabels(_probPlot.Axis, _inputData.SPL.Labels)
 
         ' _counter19 is 1 only while the controls are refilled from _probPlot and is set back to 0
         ' afterwards.

@@ -70,7 +70,7 @@ Partial Public NotInheritable Class ProbPlotFrm
         HoverButton.Text = StringTable.ReadString(47361)
     End Select
 
-    AxisHelper.CreatePlotAxisParams(_probPlot.Axis, _inputData.SPL.Labels)
+    AxisHelper.ApplyAxisLabels(_probPlot.Axis, _inputData.SPL.Labels)
     ' Follows ButtonOrangeSlot80, so this line is hidden only in mode 2.
     BottomHeadingLine.Visible = ButtonOrangeSlot80.Visible
 

@@ -206,7 +206,7 @@ Partial Public Class QCPlotFrm
 		' applied to the axis afterwards.
 		Plot.ApplyDefaults()
 		
-		Reporting.AxisHelper.SetMonths(Plot.Axis, PlotInput.SPL.Labels)
+		Reporting.AxisHelper.ApplyAxisLabels(Plot.Axis, PlotInput.SPL.Labels)
 		
 		'Set up the loading flag so that we update the label value.
 		_isLoading = 1

@@ -56,7 +56,7 @@ Partial Public NotInheritable Class QCPlotFrm
                 StartWaitLbl.Text = StringTable.ReadString(47361)
         End Select
         ' This runs after every case, so all three paths get axis labels.
-        AxisHelper.SetAxisLabels(Plot.Axis, PlotInput.SPL.Labels)
+        AxisHelper.ApplyAxisLabels(Plot.Axis, PlotInput.SPL.Labels)
         LoadLocalizedTexts()
         SetupButtonGroup()
         StyleMapper.AttachHoverHandlers(Me, StyleMapper.ControlPosition.Primary)

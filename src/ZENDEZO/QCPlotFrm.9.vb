@@ -261,10 +261,10 @@ Partial Public NotInheritable Class QCPlotFrm
                 ' help topic.
                 Case Button92.Name, Button12.Name
                     HelpContextId = 217
-                    AxisHelper.EditAxisLink(Plot.Axis(2), Plot.Axis(3), _hasMajorXTicks, _hasMinorXTicks, StringTable.ReadString(51398), LineVariant, False)
+                    AxisHelper.EditAxisGrids(Plot.Axis(2), Plot.Axis(3), _hasMajorXTicks, _hasMinorXTicks, StringTable.ReadString(51398), LineVariant, False)
                 Case Button103.Name, Button25.Name
                     HelpContextId = 218
-                    AxisHelper.EditAxisLink(Plot.Axis(0), Plot.Axis(1), _columnWidth, _hasMinorYTicks, StringTable.ReadString(51463), LineVariant, False)
+                    AxisHelper.EditAxisGrids(Plot.Axis(0), Plot.Axis(1), _columnWidth, _hasMinorYTicks, StringTable.ReadString(51463), LineVariant, False)
                 Case Button122.Name
                     HelpContextId = 219
                     ' Both of these buttons open the same extend dialog and differ only in help

@@ -230,7 +230,7 @@ Partial Public NotInheritable Class RosePlotFrm
         _rosePlot.ApplyDefaults()
 
         ' Axis defaults come from the input labels and are written after ApplyDefaults.
-        AxisHelper.HSetupOptionsDefaults(_rosePlot.Axis, Input.SPL.Labels)
+        AxisHelper.ApplyAxisLabels(_rosePlot.Axis, Input.SPL.Labels)
 
         ' _counterP is 1 only while the controls are reloaded, then returns to 0.
         _counterP = 1

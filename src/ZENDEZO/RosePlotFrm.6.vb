@@ -108,7 +108,7 @@ Partial Public NotInheritable Class RosePlotFrm
 
         ' This runs for every init type. If GraphicsInitType is outside 0 to 2, no data is loaded
         ' and the labels come from whatever _rosePlot already holds.
-        Call AxisHelper.LoadReferenceStringsLegend(_rosePlot.Axis, Input.SPL.Labels)
+        Call AxisHelper.ApplyAxisLabels(_rosePlot.Axis, Input.SPL.Labels)
         ' This must come after the Select because it copies the visibility that the chosen case
         ' gave ButtonOrange2.
         TitleLine2.Visible = GetButtonOrange2().Visible

@@ -320,8 +320,8 @@ Namespace ZENDEZO
         Case ApplyButton.Name : _legendIndexCurrent = 625 : AxisHelper.ShowFillDialog(StringTable.ReadString(336409), _rosePlot.InteriorObjectsFills, False, "", Enums._SourceType.Fills, _rosePlot.InteriorObjectsFills, _drawOrderCount, False)
         Case Button49.Name : _legendIndexCurrent = 631 : editButton = Button49 : AxisHelper.EditTextFormat(editButton, _rosePlot.MagnitudeLabelFont, StringTable.ReadString(336448), _drawOrderCount) : Button49 = DirectCast(editButton, RenlevoControls.ButtonNC)
         Case Button21.Name : _legendIndexCurrent = 632 : editButton = Button21 : AxisHelper.EditTextFormat(editButton, _rosePlot.ReferenceCircleLabelFont, StringTable.ReadString(336523), _drawOrderCount) : Button21 = DirectCast(editButton, RenlevoControls.ButtonNC)
-        Case Button19.Name : _legendIndexCurrent = 633 : editButton = Button19 : AxisHelper.EditTickmarkFormat(0, editButton, _rosePlot.ReferenceCircle, _rosePlot.ReferenceCircleMajorTickmarkFormat, StringTable.ReadString(336612), 1, _drawOrderCount) : Button19 = DirectCast(editButton, RenlevoControls.ButtonNC)
-        Case Button16.Name : _legendIndexCurrent = 634 : editButton = Button16 : AxisHelper.EditTickmarkFormat(0, editButton, _rosePlot.ReferenceCircle, _rosePlot.ReferenceCircleMinorTickmarkFormat, StringTable.ReadString(336677), 1, _drawOrderCount) : Button16 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case Button19.Name : _legendIndexCurrent = 633 : editButton = Button19 : AxisHelper.EditTickmarks(0, editButton, _rosePlot.ReferenceCircle, _rosePlot.ReferenceCircleMajorTickmarkFormat, StringTable.ReadString(336612), 1, _drawOrderCount) : Button19 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case Button16.Name : _legendIndexCurrent = 634 : editButton = Button16 : AxisHelper.EditTickmarks(0, editButton, _rosePlot.ReferenceCircle, _rosePlot.ReferenceCircleMinorTickmarkFormat, StringTable.ReadString(336677), 1, _drawOrderCount) : Button16 = DirectCast(editButton, RenlevoControls.ButtonNC)
         ' Unknown buttons reset the code to 0 but still cause a redraw, since ok stays True.
         Case Else : _legendIndexCurrent = 0
 

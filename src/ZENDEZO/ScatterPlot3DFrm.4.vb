@@ -77,7 +77,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
                 GetOrangeButtonEighth().Visible = True
                 GetResetButton().Text = StringTable.ReadString(76433)
         End Select
-        AxisHelper.SetAxisLabels(Plot.Axis, _plotSettings.Params.Labels)
+        AxisHelper.ApplyAxisLabels(Plot.Axis, _plotSettings.Params.Labels)
         ' This must come after the Select Case, because the heading line copies the visibility
         ' that branch gave the eighth orange button.
         MainHeadingLine.Visible = GetOrangeButtonEighth().Visible

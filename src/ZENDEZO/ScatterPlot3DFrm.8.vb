@@ -211,7 +211,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 		Cursor.Current = Cursors.WaitCursor
 		' Subtype, axis labels and min/max deltas are set before PlotPlot draws from them.
 		Plot.ApplyPlotSubType(_plotSettings.Params.PlotSubType)
-		AxisHelper.AssignOneAxisNamesAndLabels(Plot.Axis, _plotSettings.Params.Labels)
+		AxisHelper.ApplyAxisLabels(Plot.Axis, _plotSettings.Params.Labels)
 		SetOneAxisMinMaxDeltas()
 		' _intValue23 is 1 only while PlotPlot runs; with no Try/Finally an exception leaves it at
 		' 1 and the wait cursor shown.

@@ -221,7 +221,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
         ' Order matters here: apply the sub-type, rescale the axes, relabel, and only then refill
         ' the controls so they show the recomputed settings.
         _scatterPlot.ApplyPlotSubType(ScatterPlotIn.ScatterParms.PlotSubType)
-        AxisHelper.ReScalePlot(_scatterPlot.Axis, ScatterPlotIn.ScatterParms.Labels)
+        AxisHelper.ApplyAxisLabels(_scatterPlot.Axis, ScatterPlotIn.ScatterParms.Labels)
         ApplyPlotSubTypeLabels()
         ' Suppresses the layout rebuilds in ComboSelectionChanged while the controls are being
         ' set.

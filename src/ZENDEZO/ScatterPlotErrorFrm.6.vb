@@ -77,7 +77,7 @@ Namespace ZENDEZO
                 GetButtonOrangeSlot32().Visible = True
                 Button023.Text = StringTable.ReadString(44165)
         End Select
-        AxisHelper.AxisPlotSet(_scatterPlot.Axis, ScatterPlotIn.ScatterParms.Labels)
+        AxisHelper.ApplyAxisLabels(_scatterPlot.Axis, ScatterPlotIn.ScatterParms.Labels)
 
         ' This mirrors the slot 32 button's visibility, so it must run after the Select sets that
         ' button.

@@ -208,7 +208,7 @@ Namespace ZENDEZO
 			' Configure runs first, then the axis labels are copied, so the labels are set on the
 			' configured axes before the controls are refilled.
 			_scatterPlot.Configure(PlotInput.ScatterParms.PlotSubType)
-			AxisHelper.CopyAxisInmToAxis(_scatterPlot.Axis, PlotInput.ScatterParms.Labels)
+			AxisHelper.ApplyAxisLabels(_scatterPlot.Axis, PlotInput.ScatterParms.Labels)
 			ApplyPlotSubTypeTexts()
 			' _intFieldY is 1 only while InitializeControls refills the controls from
 			' _scatterPlot, and it is 0 again afterwards.

@@ -176,23 +176,23 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
             Case SpinBox66.Name
                 SurfacePlot.FillStrip(2).FillFormat.Transparency = CType(SpinBox66.Value, Integer)
             Case GetSpinBox042().Name
-                SurfacePlot.Layout3D.Xangle = GetSpinBox042().Value
+                SurfacePlot.Layout3D.Minimum = GetSpinBox042().Value
 
             Case GetSpinBox108().Name
-                SurfacePlot.Layout3D.Yangle = GetSpinBox108().Value
+                SurfacePlot.Layout3D.Maximum = GetSpinBox108().Value
             Case GetSpinBox02().Name
-                SurfacePlot.Layout3D.Zangle = GetSpinBox02().Value
+                SurfacePlot.Layout3D.Mean = GetSpinBox02().Value
             Case GetSpinBox032().Name
-                SurfacePlot.Layout3D.Perspective = GetSpinBox032().Value
+                SurfacePlot.Layout3D.Height = GetSpinBox032().Value
             Case GetSpinBox052().Name
-                SurfacePlot.Layout3D.PerspectiveScale = GetSpinBox052().Value
+                SurfacePlot.Layout3D.Median = GetSpinBox052().Value
             Case GetSpinBox08().Name
-                SurfacePlot.Layout3D.DepthOffset = GetSpinBox08().Value
+                SurfacePlot.Layout3D.Scale = GetSpinBox08().Value
             Case GetSpinBox06().Name
-                SurfacePlot.Layout3D.StripsBetweenWallsRotation = GetSpinBox06().Value
+                SurfacePlot.Layout3D.Gap = GetSpinBox06().Value
 
             Case GetSpinBox07().Name
-                SurfacePlot.Layout3D.MinimumWallSeparation = GetSpinBox07().Value
+                SurfacePlot.Layout3D.Depth = GetSpinBox07().Value
 
         End Select
 

@@ -202,7 +202,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 		Application.DoEvents()
 		Cursor.Current = Cursors.WaitCursor
 		SurfacePlot.SetDefaults(InputModel.PlotParams.PlotSubType)	'Overwrite all changes with original values
-		AxisHelper.CodeToAxisParms(SurfacePlot.Axis, InputModel.PlotParams.Labels)		'Overwrite just labels
+		AxisHelper.ApplyAxisLabels(SurfacePlot.Axis, InputModel.PlotParams.Labels)		'Overwrite just labels
 		ApplyPlotSubTypeSettings()
 		' Set to 1 so that, by the field's rule, control events are held off while
 		' InitializeSurfaceControls refills every control. It goes back to 0 before the redraw.

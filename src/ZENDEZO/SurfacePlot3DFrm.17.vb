@@ -9,45 +9,45 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
         ' SurfacePlot must be assigned first.
         Dim spinBox As SpinBoxNC = GetSpinBox042()
-        SetSpinBoxValue(spinBox, SurfacePlot.Layout3D.HorizontalSize)
+        SetSpinBoxValue(spinBox, SurfacePlot.Layout3D.Minimum)
         SpinBox042 = spinBox
 
         spinBox = GetSpinBox108()
-        SetSpinBoxValue(spinBox, SurfacePlot.Layout3D.VerticalSize)
+        SetSpinBoxValue(spinBox, SurfacePlot.Layout3D.Maximum)
         SpinBox108 = spinBox
 
         spinBox = GetSpinBox02()
-        SetSpinBoxValue(spinBox, SurfacePlot.Layout3D.DepthSize)
+        SetSpinBoxValue(spinBox, SurfacePlot.Layout3D.Mean)
         SpinBox02 = spinBox
 
         spinBox = GetSpinBox032()
-        SetSpinBoxValue(spinBox, SurfacePlot.Layout3D.CameraDistance)
+        SetSpinBoxValue(spinBox, SurfacePlot.Layout3D.Height)
         SpinBox032 = spinBox
 
         spinBox = GetSpinBox052()
-        SetSpinBoxValue(spinBox, SurfacePlot.Layout3D.VerticalElevation)
+        SetSpinBoxValue(spinBox, SurfacePlot.Layout3D.Median)
         SpinBox052 = spinBox
 
         Dim checkBox As System.Windows.Forms.CheckBox = CheckBox01
         ' The value is written back to Layout3D.Surface after SyncCheckBoxState, so whatever that
         ' call leaves in surfaceValue is what the layout keeps.
-        Dim surfaceValue As Integer = CInt(SurfacePlot.Layout3D.Surface)
+        Dim surfaceValue As Integer = CInt(SurfacePlot.Layout3D.Decision)
         SyncCheckBoxState(checkBox, surfaceValue)
-        SurfacePlot.Layout3D.Surface = CType(surfaceValue, Enums._YesNo)
+        SurfacePlot.Layout3D.Decision = CType(surfaceValue, Enums._YesNo)
         ' Casting through Object throws InvalidCastException if this check box is not a
         ' CheckBoxNC.
         CheckBox014 = CType(CObj(checkBox), CheckBoxNC)
 
         spinBox = GetSpinBox08()
-        SetSpinBoxValue(spinBox, SurfacePlot.Layout3D.SurfaceSize)
+        SetSpinBoxValue(spinBox, SurfacePlot.Layout3D.Scale)
         SpinBox08 = spinBox
 
         spinBox = GetSpinBox06()
-        SetSpinBoxValue(spinBox, SurfacePlot.Layout3D.HorizontalGap)
+        SetSpinBoxValue(spinBox, SurfacePlot.Layout3D.Gap)
         SpinBox06 = spinBox
 
         spinBox = GetSpinBox07()
-        SetSpinBoxValue(spinBox, SurfacePlot.Layout3D.VerticalGap)
+        SetSpinBoxValue(spinBox, SurfacePlot.Layout3D.Depth)
         SpinBox07 = spinBox
 
         ' Runs only after every control holds its stored value.

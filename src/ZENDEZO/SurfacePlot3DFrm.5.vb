@@ -109,7 +109,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
                 OrangeButtonG.Visible = True
                 GetButton102.Text = StringTable.ReadString(76433)
         End Select
-        AxisHelper.ChangeLabelOrientation(SurfacePlot.Axis, InputModel.PlotParams.Labels)
+        AxisHelper.ApplyAxisLabels(SurfacePlot.Axis, InputModel.PlotParams.Labels)
         ' This must follow the Select, because it copies the button visibility chosen there.
         TopHeadingLine.Visible = OrangeButtonG.Visible
         _statusText = StringTable.ReadString(47414)

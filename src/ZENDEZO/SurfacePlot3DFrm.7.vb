@@ -350,7 +350,7 @@ Partial Public Class SurfacePlot3DFrm
 			' This box has no single dependent control. UpdateControlStates runs after the flag
 			' changes so the controls that depend on the 3D layout see the new value.
 			Case CheckBox01.Name
-				PlotRenderer3.SetFlagFromCheckBox(CheckBox01, SurfacePlot.Layout3D.Enable3DLayout)
+				PlotRenderer3.SetFlagFromCheckBox(CheckBox01, SurfacePlot.Layout3D.Decision)
 				UpdateControlStates()
 
 			Case CheckBox50.Name

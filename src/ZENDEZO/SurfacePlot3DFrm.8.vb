@@ -189,48 +189,48 @@ Partial Public Class SurfacePlot3DFrm
             CurrentItemId = 201
             ' Axes 0 and 1 pass 0 as the last numeric argument, while axes 3, 2 and 4 pass 1. The
             ' combined tick mark editors below use the same 0/1 and 3/2 pairing.
-            AxisHelper.EditTickmarkLine(0, Button112, SurfacePlot.Axis(0).Line, SurfacePlot.Axis(0).TickMajor, StringTable.ReadString(345998), 0, FormType)
+            AxisHelper.EditTickmarks(0, Button112, SurfacePlot.Axis(0).Line, SurfacePlot.Axis(0).TickMajor, StringTable.ReadString(345998), 0, FormType)
          Case Button12.Name
             CurrentItemId = 202
-            AxisHelper.EditTickmarkLine(0, Button12, SurfacePlot.Axis(0).Line, SurfacePlot.Axis(0).TickMinor, StringTable.ReadString(346055), 0, FormType)
+            AxisHelper.EditTickmarks(0, Button12, SurfacePlot.Axis(0).Line, SurfacePlot.Axis(0).TickMinor, StringTable.ReadString(346055), 0, FormType)
          Case Button19.Name
             CurrentItemId = 203
-            AxisHelper.EditTickmarkLine(0, Button19, SurfacePlot.Axis(1).Line, SurfacePlot.Axis(1).TickMajor, StringTable.ReadString(346112), 0, FormType)
+            AxisHelper.EditTickmarks(0, Button19, SurfacePlot.Axis(1).Line, SurfacePlot.Axis(1).TickMajor, StringTable.ReadString(346112), 0, FormType)
          Case Button18.Name
             CurrentItemId = 204
-            AxisHelper.EditTickmarkLine(0, Button18, SurfacePlot.Axis(1).Line, SurfacePlot.Axis(1).TickMinor, StringTable.ReadString(346167), 0, FormType)
+            AxisHelper.EditTickmarks(0, Button18, SurfacePlot.Axis(1).Line, SurfacePlot.Axis(1).TickMinor, StringTable.ReadString(346167), 0, FormType)
 
          Case Button10.Name
             CurrentItemId = 205
-            AxisHelper.EditTickmarkLine(0, Button10, SurfacePlot.Axis(3).Line, SurfacePlot.Axis(3).TickMajor, StringTable.ReadString(346222), 1, FormType)
+            AxisHelper.EditTickmarks(0, Button10, SurfacePlot.Axis(3).Line, SurfacePlot.Axis(3).TickMajor, StringTable.ReadString(346222), 1, FormType)
          Case Button09.Name
             CurrentItemId = 206
-            AxisHelper.EditTickmarkLine(0, Button09, SurfacePlot.Axis(3).Line, SurfacePlot.Axis(3).TickMinor, StringTable.ReadString(346277), 1, FormType)
+            AxisHelper.EditTickmarks(0, Button09, SurfacePlot.Axis(3).Line, SurfacePlot.Axis(3).TickMinor, StringTable.ReadString(346277), 1, FormType)
          Case Button21.Name
             CurrentItemId = 207
-            AxisHelper.EditTickmarkLine(0, Button21, SurfacePlot.Axis(2).Line, SurfacePlot.Axis(2).TickMajor, StringTable.ReadString(346332), 1, FormType)
+            AxisHelper.EditTickmarks(0, Button21, SurfacePlot.Axis(2).Line, SurfacePlot.Axis(2).TickMajor, StringTable.ReadString(346332), 1, FormType)
          Case Button20.Name
             CurrentItemId = 208
-            AxisHelper.EditTickmarkLine(0, Button20, SurfacePlot.Axis(2).Line, SurfacePlot.Axis(2).TickMinor, StringTable.ReadString(346389), 1, FormType)
+            AxisHelper.EditTickmarks(0, Button20, SurfacePlot.Axis(2).Line, SurfacePlot.Axis(2).TickMinor, StringTable.ReadString(346389), 1, FormType)
 
          Case Axis4MajorTickButton.Name
             CurrentItemId = 225
-            AxisHelper.EditTickmarkLine(0, Axis4MajorTickButton, SurfacePlot.Axis(4).Line, SurfacePlot.Axis(4).TickMajor, StringTable.ReadString(346446), 1, FormType)
+            AxisHelper.EditTickmarks(0, Axis4MajorTickButton, SurfacePlot.Axis(4).Line, SurfacePlot.Axis(4).TickMajor, StringTable.ReadString(346446), 1, FormType)
          Case Axis4MinorTickButton.Name
             CurrentItemId = 226
-            AxisHelper.EditTickmarkLine(0, Axis4MinorTickButton, SurfacePlot.Axis(4).Line, SurfacePlot.Axis(4).TickMinor, StringTable.ReadString(346503), 1, FormType)
+            AxisHelper.EditTickmarks(0, Axis4MinorTickButton, SurfacePlot.Axis(4).Line, SurfacePlot.Axis(4).TickMinor, StringTable.ReadString(346503), 1, FormType)
 
          ' Two buttons share each of these cases and open the same editor with the same
          ' CurrentItemId. Axis 4 is passed as both axes of its pair.
          Case ButtonC.Name, ButtonG.Name
             CurrentItemId = 217
-            AxisHelper.EditAxisTickmarks(SurfacePlot.Axis(3), SurfacePlot.Axis(2), _majorTicksAxis23, _minorTicksAxis23, StringTable.ReadString(51398), FormType, False)
+            AxisHelper.EditAxisGrids(SurfacePlot.Axis(3), SurfacePlot.Axis(2), _majorTicksAxis23, _minorTicksAxis23, StringTable.ReadString(51398), FormType, False)
          Case ButtonD.Name, Button014.Name
             CurrentItemId = 218
-            AxisHelper.EditAxisTickmarks(SurfacePlot.Axis(0), SurfacePlot.Axis(1), _majorTicksAxis01, _minorTicksAxis01, StringTable.ReadString(51463), FormType, False)
+            AxisHelper.EditAxisGrids(SurfacePlot.Axis(0), SurfacePlot.Axis(1), _majorTicksAxis01, _minorTicksAxis01, StringTable.ReadString(51463), FormType, False)
          Case Axis4TickmarksButton.Name, Axis4TickmarksButton2.Name
             CurrentItemId = 221
-            AxisHelper.EditAxisTickmarks(SurfacePlot.Axis(4), SurfacePlot.Axis(4), _majorTicksAxis4, _minorTicksAxis4, StringTable.ReadString(347038), FormType, False)
+            AxisHelper.EditAxisGrids(SurfacePlot.Axis(4), SurfacePlot.Axis(4), _majorTicksAxis4, _minorTicksAxis4, StringTable.ReadString(347038), FormType, False)
 
          Case CalculateButton.Name
             CurrentItemId = 230

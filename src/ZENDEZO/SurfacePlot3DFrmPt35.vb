@@ -106,7 +106,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         End If
 
         ' Only Show_2D selects Radio01; every other ShowWall value falls to Radio02.
-        Select Case SurfacePlot.Layout3D.ShowWall
+        Select Case SurfacePlot.Layout3D.Display
             Case Enums._Display.Show_2D
                 Radio01.Checked = True
             Case Else

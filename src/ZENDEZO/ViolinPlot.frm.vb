@@ -220,7 +220,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
       System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
       _violinPlot.Initialize(FormType, DataInputType)
       ' The axis labels come from the plot input and are applied after the reset to defaults.
-      Reporting.AxisHelper.AssignAxisLabels(_violinPlot.Axis, PlotInput.SPL.Labels)
+      Reporting.AxisHelper.ApplyAxisLabels(_violinPlot.Axis, PlotInput.SPL.Labels)
       ' Loading defaults sets many controls, so the depth of 1 stops error bar rearranging for
       ' each one. The depth goes back to 0 before the redraw.
       _errorBarDepth = 1

@@ -77,7 +77,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 RunButton.Text = StringTable.ReadString(47361)
         End Select
         ' Runs after the Select so the axis is set up for all three init types.
-        AxisHelper.GraphicsSetup(_violinPlot.Axis, PlotInput.SPL.Labels)
+        AxisHelper.ApplyAxisLabels(_violinPlot.Axis, PlotInput.SPL.Labels)
 
         LoadLocalizedText()
         InitializeButtons()
