@@ -393,17 +393,17 @@ Partial Module AxisHelper
       Dim pErr0 As XYMinMaxType
 
       If Z1 = False Then
-         Call ChartRenderer2.SetPointLoc(pen1(0), Z1, Y1, Z2, pErr0)
-         Call ChartRenderer2.SetPointLoc(pen1(1), Z1, Y1, z3, pErr0)
-         Call ChartRenderer2.SetPointLoc(pen1(2), Z1, Y2, z3, pErr0)
-         Call ChartRenderer2.SetPointLoc(pen1(3), Z1, Y2, Z2, pErr0)
-         Call ChartRenderer2.SetPointLoc(pen1(4), Z1, Y1, Z2, pErr0)
+         Call ChartRenderer2.SetPoint(pen1(0), Z1, Y1, Z2, pErr0)
+         Call ChartRenderer2.SetPoint(pen1(1), Z1, Y1, z3, pErr0)
+         Call ChartRenderer2.SetPoint(pen1(2), Z1, Y2, z3, pErr0)
+         Call ChartRenderer2.SetPoint(pen1(3), Z1, Y2, Z2, pErr0)
+         Call ChartRenderer2.SetPoint(pen1(4), Z1, Y1, Z2, pErr0)
       ElseIf Z1 = SIDES Then
-         Call ChartRenderer2.SetPointLoc(pen1(0), Z1, Y1, Z2, pErr0)
-         Call ChartRenderer2.SetPointLoc(pen1(1), Z1, Y1, z3, pErr0)
-         Call ChartRenderer2.SetPointLoc(pen1(2), Z1, Y2, z3, pErr0)
-         Call ChartRenderer2.SetPointLoc(pen1(3), Z1, Y2, Z2, pErr0)
-         Call ChartRenderer2.SetPointLoc(pen1(4), Z1, Y1, Z2, pErr0)
+         Call ChartRenderer2.SetPoint(pen1(0), Z1, Y1, Z2, pErr0)
+         Call ChartRenderer2.SetPoint(pen1(1), Z1, Y1, z3, pErr0)
+         Call ChartRenderer2.SetPoint(pen1(2), Z1, Y2, z3, pErr0)
+         Call ChartRenderer2.SetPoint(pen1(3), Z1, Y2, Z2, pErr0)
+         Call ChartRenderer2.SetPoint(pen1(4), Z1, Y1, Z2, pErr0)
       End If
       ' offsetAmount reaches DrawPointSeries as its currentLine index, not as a pixel offset.
       Call DrawPointSeries(0, offsetAmount, lineGroups, 4, pen1, pErr0, printTo, g)

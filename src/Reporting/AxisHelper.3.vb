@@ -57,7 +57,7 @@ Partial Module AxisHelper
 			Dim sinAngle As Double = System.Math.Sin(radians)
 			Dim pointX As Double = startPoint.X + radiusX + (radiusX * cosAngle * cosRotation - radiusY * sinAngle * sinRotation)
 			Dim pointY As Double = startPoint.Y + direction * radiusY + (radiusX * cosAngle * sinRotation + radiusY * sinAngle * cosRotation)
-			ChartRenderer2.StorePoint(points(pointIndex - 1), False, CInt(pointX), CInt(pointY), bounds)
+			ChartRenderer2.SetPoint(points(pointIndex - 1), False, CInt(pointX), CInt(pointY), bounds)
 		Next pointIndex
 
 	End Sub

@@ -412,7 +412,7 @@ Partial Module BarChartRenderer
                             If .Loaded Then
                                 withinFill = .FillGrp(1)
                                 withinCount = withinCount + 1
-                                ChartRenderer2.SetConnectPoint(withinPoints(withinCount), chart.Meta.Rotated, .X, .Y(3), withinMinMax)
+                                ChartRenderer2.SetPoint(withinPoints(withinCount), chart.Meta.Rotated, .X, .Y(3), withinMinMax)
                             End If
                         End With
                     Next withinSub
@@ -439,7 +439,7 @@ Partial Module BarChartRenderer
                                 ' With one factor, every between-group line uses fill group 1.
                                 If chart.NumFactors = 1 Then betweenFill = 1 Else betweenFill = .FillGrp(2)
                                 betweenCount = betweenCount + 1
-                                ChartRenderer2.SetConnectPoint(betweenPoints(betweenCount), chart.Meta.Rotated, .X, .Y(3), betweenMinMax)
+                                ChartRenderer2.SetPoint(betweenPoints(betweenCount), chart.Meta.Rotated, .X, .Y(3), betweenMinMax)
                             End If
                         End With
                     Next betweenGroup

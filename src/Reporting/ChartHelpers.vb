@@ -1578,6 +1578,10 @@ Module ChartHelpers
         CenterOverParent = 1
         CenterOnScreen = 2
         CascadeOffset = 3
+        ' Named by the data window's side dialogs; AlignFormTo has no case for them and leaves
+        ' the form where it is.
+        RightOf = 4
+        VarsInfo = 5
     End Enum
 
     Friend Enum TextBoxMode As Integer

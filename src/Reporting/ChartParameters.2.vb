@@ -71,7 +71,7 @@ Partial Friend NotInheritable Class ChartParameters
 			Call ProcDataHelpers.InitializeFactors(PanelObjects(208).V(0), 0, 0, NodeCount, FactorsSecondary)
 			PrintRows = 0
 			If NodeCount > 0 Then
-				_chartParams.RespVar = FactorsSecondary(1).Var.VarNo()
+				_chartParams.RespVar = FactorsSecondary(1).Var.VarNo
 				_chartParams.RespVarFormat = FactorsSecondary(1).Var.Format
 				_chartParams.RespVarDataType = FactorsSecondary(1).Var.DataType
 				PrintRows = ProcDataHelpers.FindLastFilledRow(_chartParams.RespVar, RepeatCount)
@@ -325,8 +325,8 @@ Partial Friend NotInheritable Class ChartParameters
 		Call ProcDataHelpers.InitializeFactors(PanelObjects(2).V(0), 0, 0, GroupMode, FactorsPrimary)
 		PrintWidth = 0
 		If GroupMode > 0 Then
-			_chartParams.LabelVar = FactorsPrimary(1).Var.VarNo()
-			_chartParams.LabelVarFormat = FactorsPrimary(1).Var.Format()
+			_chartParams.LabelVar = FactorsPrimary(1).Var.VarNo
+			_chartParams.LabelVarFormat = FactorsPrimary(1).Var.Format
 			PrintWidth = ProcDataHelpers.FindLastFilledRow(_chartParams.LabelVar, RepeatCount)
 		End If
 		_chartParams.PointLabelVar = SpecParser.ParseSingleIndex(0, PanelObjects(228).V(0))
@@ -334,9 +334,9 @@ Partial Friend NotInheritable Class ChartParameters
 		Call ProcDataHelpers.InitializeFactors(PanelObjects(228).V(0), 0, 0, BranchCount, FactorsRow)
 		PrintOffset = 0
 		If BranchCount > 0 Then
-			_chartParams.PointLabelVar = FactorsRow(1).Var.VarNo()
-			_chartParams.PointLabelVarFormat = FactorsRow(1).Var.Format()
-			_chartParams.PointLabelVarDataType = FactorsRow(1).Var.DataType()
+			_chartParams.PointLabelVar = FactorsRow(1).Var.VarNo
+			_chartParams.PointLabelVarFormat = FactorsRow(1).Var.Format
+			_chartParams.PointLabelVarDataType = FactorsRow(1).Var.DataType
 			PrintOffset = ProcDataHelpers.FindLastFilledRow(_chartParams.PointLabelVar, RepeatCount)
 		End If
 		If _chartParams.InputType = 1 Then
@@ -481,9 +481,9 @@ Partial Friend NotInheritable Class ChartParameters
 				Call ProcDataHelpers.InitializeFactors(PanelObjects(221).V(0), 0, 0, SiblingIndex, FactorsGroup)
 				FirstIndex = 0
 				If SiblingIndex > 0 Then
-					_chartParams.KeepRowsCalcOneVar = FactorsGroup(1).Var.VarNo()
-					_chartParams.KeepRowsCalcOneVarFormat = FactorsGroup(1).Var.Format()
-					_chartParams.KeepRowsCalcOneVarDataType = FactorsGroup(1).Var.DataType()
+					_chartParams.KeepRowsCalcOneVar = FactorsGroup(1).Var.VarNo
+					_chartParams.KeepRowsCalcOneVarFormat = FactorsGroup(1).Var.Format
+					_chartParams.KeepRowsCalcOneVarDataType = FactorsGroup(1).Var.DataType
 					FirstIndex = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, RepeatCount)
 				End If
 				_chartParams.KeepRowsCalcOneVal = PanelObjects(222).V(0)
@@ -495,9 +495,9 @@ Partial Friend NotInheritable Class ChartParameters
 				Call ProcDataHelpers.InitializeFactors(PanelObjects(223).V(0), 0, 0, RootIndex, FactorsBlock)
 				LastIndex = 0
 				If RootIndex > 0 Then
-					_chartParams.RemoveRowsCalcOneVar = FactorsBlock(1).Var.VarNo()
-					_chartParams.RemoveRowsCalcOneVarFormat = FactorsBlock(1).Var.Format()
-					_chartParams.RemoveRowsCalcOneVarDataType = FactorsBlock(1).Var.DataType()
+					_chartParams.RemoveRowsCalcOneVar = FactorsBlock(1).Var.VarNo
+					_chartParams.RemoveRowsCalcOneVarFormat = FactorsBlock(1).Var.Format
+					_chartParams.RemoveRowsCalcOneVarDataType = FactorsBlock(1).Var.DataType
 					LastIndex = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, RepeatCount)
 				End If
 				_chartParams.RemoveRowsCalcOneVal = PanelObjects(224).V(0)
@@ -538,9 +538,9 @@ Partial Friend NotInheritable Class ChartParameters
 				Call ProcDataHelpers.InitializeFactors(PanelObjects(227).V(0), 0, 0, ChildIndex, FactorsColumn)
 				HeaderLines = 0
 				If ChildIndex > 0 Then
-					_chartParams.StageVar = FactorsColumn(1).Var.VarNo()
-					_chartParams.StageVarFormat = FactorsColumn(1).Var.Format()
-					_chartParams.StageVarDataType = FactorsColumn(1).Var.DataType()
+					_chartParams.StageVar = FactorsColumn(1).Var.VarNo
+					_chartParams.StageVarFormat = FactorsColumn(1).Var.Format
+					_chartParams.StageVarDataType = FactorsColumn(1).Var.DataType
 					HeaderLines = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, RepeatCount)
 				End If
 				_chartParams.CalcRows.Method = 7
@@ -555,9 +555,9 @@ Partial Friend NotInheritable Class ChartParameters
 				Call ProcDataHelpers.InitializeFactors(PanelObjects(247).V(0), 0, 0, StepCount, FactorsLevel)
 				StartColumn = 0
 				If StepCount > 0 Then
-					_chartParams.KeepRowsCalcMultVar = FactorsLevel(1).Var.VarNo()
-					_chartParams.KeepRowsCalcMultVarFormat = FactorsLevel(1).Var.Format()
-					_chartParams.KeepRowsCalcMultVarDataType = FactorsLevel(1).Var.DataType()
+					_chartParams.KeepRowsCalcMultVar = FactorsLevel(1).Var.VarNo
+					_chartParams.KeepRowsCalcMultVarFormat = FactorsLevel(1).Var.Format
+					_chartParams.KeepRowsCalcMultVarDataType = FactorsLevel(1).Var.DataType
 					StartColumn = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, RepeatCount)
 				End If
 				_chartParams.KeepRowsCalcMultVal = PanelObjects(248).V(0)
@@ -570,9 +570,9 @@ Partial Friend NotInheritable Class ChartParameters
 				Call ProcDataHelpers.InitializeFactors(PanelObjects(249).V(0), 0, 0, PassCount, FactorsSet)
 				EndColumn = 0
 				If PassCount > 0 Then
-					_chartParams.RemoveRowsCalcMultVar = FactorsSet(1).Var.VarNo()
-					_chartParams.RemoveRowsCalcMultVarFormat = FactorsSet(1).Var.Format()
-					_chartParams.RemoveRowsCalcMultVarDataType = FactorsSet(1).Var.DataType()
+					_chartParams.RemoveRowsCalcMultVar = FactorsSet(1).Var.VarNo
+					_chartParams.RemoveRowsCalcMultVarFormat = FactorsSet(1).Var.Format
+					_chartParams.RemoveRowsCalcMultVarDataType = FactorsSet(1).Var.DataType
 					EndColumn = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, RepeatCount)
 				End If
 				_chartParams.RemoveRowsCalcMultVal = PanelObjects(250).V(0)

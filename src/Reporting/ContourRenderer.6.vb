@@ -131,7 +131,7 @@ Partial Module ContourRenderer
                     screenY = .Weights(pointIndex) * _
                     plot.Meta.Slope(plot.Meta.YAxisIndex) + plot.Meta.Intercept(plot.Meta.YAxisIndex)
                     With points(pointIndex - 1)
-                        Call ChartRenderer2.c1835cef61f8e9f4cef9b9c541e32cb65(points(pointIndex - 1), False, CInt(screenX), CInt(screenY), minMax)
+                        Call ChartRenderer2.SetPoint(points(pointIndex - 1), False, CInt(screenX), CInt(screenY), minMax)
                     End With
                 Next pointIndex
                 ' A closed line gets its first point added again at the end. Example: 5 points
@@ -144,7 +144,7 @@ Partial Module ContourRenderer
                     screenY = .Weights(1) * _
                     plot.Meta.Slope(plot.Meta.YAxisIndex) + plot.Meta.Intercept(plot.Meta.YAxisIndex)
                     With points(lastIndex)
-                        Call ChartRenderer2.c1835cef61f8e9f4cef9b9c541e32cb65(points(lastIndex), False, CInt(screenX), CInt(screenY), minMax)
+                        Call ChartRenderer2.SetPoint(points(lastIndex), False, CInt(screenX), CInt(screenY), minMax)
                     End With
                 End If
                 ' lastIndex is the upper bound of points, not the number of points.
@@ -329,7 +329,7 @@ Partial Module ContourRenderer
                             screenY = .Weights(pointIndex) * _
                             plot.Meta.Slope(plot.Meta.YAxisIndex) + plot.Meta.Intercept(plot.Meta.YAxisIndex)
                             With points(pointIndex - 1)
-                                Call ChartRenderer2.c1835cef61f8e9f4cef9b9c541e32cb65(points(pointIndex - 1), False, CInt(screenX), CInt(screenY), minMax)
+                                Call ChartRenderer2.SetPoint(points(pointIndex - 1), False, CInt(screenX), CInt(screenY), minMax)
                             End With
                         Next pointIndex
                         ' A closed polyline repeats its first point, the same way as in
@@ -342,7 +342,7 @@ Partial Module ContourRenderer
                             screenY = .Weights(1) * _
                             plot.Meta.Slope(plot.Meta.YAxisIndex) + plot.Meta.Intercept(plot.Meta.YAxisIndex)
                             With points(lastIndex)
-                                Call ChartRenderer2.c1835cef61f8e9f4cef9b9c541e32cb65(points(lastIndex), False, CInt(screenX), CInt(screenY), minMax)
+                                Call ChartRenderer2.SetPoint(points(lastIndex), False, CInt(screenX), CInt(screenY), minMax)
                             End With
                         End If
                         ReDim pointTypes(lastIndex)

@@ -69,7 +69,7 @@ Partial Friend NotInheritable Class ExportForm
 		ImageFactory.ApplyFormStyle(Me, False)
 		Factory = AppHost.Forms
 		GridForm = Factory.GetGrdForm()
-		ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.Center, GridForm, Me)
+		ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.CenterOverParent, GridForm, Me)
 		Factory.SetGrdForm(CType(GridForm, ZENDEZO.GrdFrm))
 	End Sub
 

@@ -79,7 +79,7 @@ Namespace Reporting
             lay = d.Legend.Label.LayType
             ' LegendTop is taken from the data top, so it must follow the whole top stack.
             d.Meta.LegendTop = d.Meta.AxisLoc(iTop) + d.Legend.Label.MarginAbove(lay) + d.Legend.Label.MarginBelow(lay)
-            d.Meta.LegendTop = d.Meta.LegendTop + AxisScaling.FontHeightOffset(d.Legend.Label.Font.Size)
+            d.Meta.LegendTop = d.Meta.LegendTop + AxisScaling.GetSpacingFactor(d.Legend.Label.Font.Size)
 
             ' The data area has a fixed size. The bottom axis is the data top plus DataHeight, so
             ' everything stacked above the data pushes the bottom axis down. For example, a data

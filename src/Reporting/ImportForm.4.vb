@@ -67,7 +67,7 @@ Partial Friend Class ImportForm
 
         ImageFactory.SetFormAttributes(Me, False)
 
-        ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.Center, My.Forms.GrdFrm, Me)
+        ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.CenterOverParent, My.Forms.GrdFrm, Me)
 
         ' Set last, so it is true only once loading has fully run.
         _isPreviewReady = True

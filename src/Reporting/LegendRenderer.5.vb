@@ -120,7 +120,7 @@ Namespace Reporting
             ' The legend's text offset starts from the data area top, including the extension,
             ' plus the legend label's margins and a font-size offset.
             d.Meta.LegendTop = d.Meta.AxisLoc(Top) + d.Legend.Label.MarginAbove(uCount) + d.Legend.Label.MarginBelow(uCount)
-            d.Meta.LegendTop += AxisScaling.FontHeightOffset(d.Legend.Label.Font.Size)
+            d.Meta.LegendTop += AxisScaling.GetSpacingFactor(d.Legend.Label.Font.Size)
 
             'Set the vertical location of the bottom edge of the plot area (top of the bottom axis)
             '---------------------------------------------------------------------------------------
@@ -572,22 +572,22 @@ Namespace Reporting
             ' Exact axis positions are computed from the axis lines, not the data edges, so the
             ' extension gaps are included. Each call passes its own side first and the opposite
             ' side second. Left and right use the iX scale, while top and bottom use iY.
-            d.Meta.AxisExactLoc(Left) = ChartRenderer2.ComputeExactAxisLocation _
+            d.Meta.AxisExactLoc(Left) = ChartRenderer2.ResolveAxisOffset _
                                                  (d.Axis(certaintyXAxis).CrossesAxis, d.Axis(certaintyXAxis).ScaleOpposite, _
                                                   d.Axis(certaintyXAxis).LogBaseIdOpposite, d.Meta.AxisLineLoc(Left), _
                                                   d.Meta.AxisLineLoc(Right), d.Meta.Intercept(d.Meta.XAxisIndex), d.Meta.Slope(d.Meta.XAxisIndex))
 
-            d.Meta.AxisExactLoc(Right) = ChartRenderer2.ComputeExactAxisLocation _
+            d.Meta.AxisExactLoc(Right) = ChartRenderer2.ResolveAxisOffset _
                                                   (d.Axis(certaintyYAxis).CrossesAxis, d.Axis(certaintyYAxis).ScaleOpposite, _
                                                    d.Axis(certaintyYAxis).LogBaseIdOpposite, d.Meta.AxisLineLoc(Right), _
                                                    d.Meta.AxisLineLoc(Left), d.Meta.Intercept(d.Meta.XAxisIndex), d.Meta.Slope(d.Meta.XAxisIndex))
 
-            d.Meta.AxisExactLoc(Top) = ChartRenderer2.ComputeExactAxisLocation _
+            d.Meta.AxisExactLoc(Top) = ChartRenderer2.ResolveAxisOffset _
                                                 (d.Axis(numberYAxis).CrossesAxis, d.Axis(numberYAxis).ScaleOpposite, _
                                                  d.Axis(numberYAxis).LogBaseIdOpposite, d.Meta.AxisLineLoc(Top), _
                                                  d.Meta.AxisLineLoc(Bottom), d.Meta.Intercept(d.Meta.YAxisIndex), d.Meta.Slope(d.Meta.YAxisIndex))
 
-            d.Meta.AxisExactLoc(Bottom) = ChartRenderer2.ComputeExactAxisLocation _
+            d.Meta.AxisExactLoc(Bottom) = ChartRenderer2.ResolveAxisOffset _
                                                   (d.Axis(numberXAxis).CrossesAxis, d.Axis(numberXAxis).ScaleOpposite, _
                                                    d.Axis(numberXAxis).LogBaseIdOpposite, d.Meta.AxisLineLoc(Bottom), _
                                                    d.Meta.AxisLineLoc(Top), d.Meta.Intercept(d.Meta.YAxisIndex), d.Meta.Slope(d.Meta.YAxisIndex))

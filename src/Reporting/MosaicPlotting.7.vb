@@ -71,7 +71,7 @@ Partial Module MosaicPlotting
         ' LegendTop depends on the data top just set, so it must follow the iExtend step. It is
         ' computed even when no legend is shown.
         plot.Meta.LegendTop = plot.Meta.AxisLoc(topSide) + plot.Legend.Label.MarginAbove(layType) + plot.Legend.Label.MarginBelow(layType)
-        plot.Meta.LegendTop = plot.Meta.LegendTop + AxisScaling.FontHeightOffset(plot.Legend.Label.Font.Size)
+        plot.Meta.LegendTop = plot.Meta.LegendTop + AxisScaling.GetSpacingFactor(plot.Legend.Label.Font.Size)
         ' This is the bottom of the data area. The bottom side then works outward in the mirror
         ' order of the top: axis line, half line width, ticks, tick labels, axis label, legend,
         ' titles.

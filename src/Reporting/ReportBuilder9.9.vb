@@ -33,13 +33,13 @@ Partial Friend NotInheritable Class ReportBuilder9
 		' InnerValue -10 shows as 80 and Epsilon 10 as 120. Every such ratio needs a nonzero
 		' MidPoint.
 		ControlItems(2) = ListSamples.FormatNumberValue(((InnerValue / MidPoint) + 1) * 100, NumberFormat)
-		ControlItems(3) = ListSamples.FormatNumberValue(((Config.Lower / MidPoint) + 1) * 100, NumberFormat)
-		ControlItems(4) = ListSamples.FormatNumberValue(((Config.Upper / MidPoint) + 1) * 100, NumberFormat)
+		ControlItems(3) = ListSamples.FormatNumberValue(((Config.LowerLimit / MidPoint) + 1) * 100, NumberFormat)
+		ControlItems(4) = ListSamples.FormatNumberValue(((Config.UpperLimit / MidPoint) + 1) * 100, NumberFormat)
 		ControlItems(5) = ListSamples.FormatNumberValue(((Epsilon / MidPoint) + 1) * 100, NumberFormat)
-		' The result is 1 only when both limits lie strictly beyond Config.Lower and Config.Upper.
+		' The result is 1 only when both limits lie strictly beyond Config.LowerLimit and Config.UpperLimit.
 		' A limit equal to a bound counts as not outside. IsOutsideRange picks the wording of the
 		' first note.
-		If InnerValue < Config.Lower And Epsilon > Config.Upper Then
+		If InnerValue < Config.LowerLimit And Epsilon > Config.UpperLimit Then
 			ControlItems(6) = StringTable.ReadString(202321)
 			IsOutsideRange = 1
 		Else
@@ -147,8 +147,8 @@ Partial Friend NotInheritable Class ReportBuilder9
 			_messageParts(1) = ListSamples.ReplaceWithFallback(_messageParts(1), StringTable.ReadString(997894), CStr(Curves(1).Totals.Count), StringTable.ReadString(5922))
 			_messageParts(1) = ListSamples.ReplaceWithFallback(_messageParts(1), StringTable.ReadString(997903), CStr(Curves(2).Totals.Count), StringTable.ReadString(5922))
 			_messageParts(1) = ListSamples.ReplaceWithFallback(_messageParts(1), StringTable.ReadString(566928), Format(ResidualValue, ""), "")
-			_messageParts(1) = ListSamples.ReplaceWithFallback(_messageParts(1), StringTable.ReadString(1004163), ListSamples.FormatNumberValue(((Config.Lower / MidPoint) + 1) * 100, NumberFormat), "")
-			_messageParts(1) = ListSamples.ReplaceWithFallback(_messageParts(1), StringTable.ReadString(1004172), ListSamples.FormatNumberValue(((Config.Upper / MidPoint) + 1) * 100, NumberFormat), "")
+			_messageParts(1) = ListSamples.ReplaceWithFallback(_messageParts(1), StringTable.ReadString(1004163), ListSamples.FormatNumberValue(((Config.LowerLimit / MidPoint) + 1) * 100, NumberFormat), "")
+			_messageParts(1) = ListSamples.ReplaceWithFallback(_messageParts(1), StringTable.ReadString(1004172), ListSamples.FormatNumberValue(((Config.UpperLimit / MidPoint) + 1) * 100, NumberFormat), "")
 			_messageParts(1) = ListSamples.ReplaceWithFallback(_messageParts(1), StringTable.ReadString(912174), ListSamples.FormatNumberValue(((InnerValue / MidPoint) + 1) * 100, NumberFormat), "")
 			_messageParts(1) = ListSamples.ReplaceWithFallback(_messageParts(1), StringTable.ReadString(1004181), ListSamples.FormatNumberValue(((Epsilon / MidPoint) + 1) * 100, NumberFormat), "")
 			AutoReportModule.AddDefinitionParts(_messageParts(1), HeTestOptions, 0)
@@ -170,8 +170,8 @@ Partial Friend NotInheritable Class ReportBuilder9
 			_messageParts(1) = ListSamples.ReplaceWithFallback(_messageParts(1), StringTable.ReadString(997894), CStr(Curves(1).Totals.Count), StringTable.ReadString(5922))
 			_messageParts(1) = ListSamples.ReplaceWithFallback(_messageParts(1), StringTable.ReadString(997903), CStr(Curves(2).Totals.Count), StringTable.ReadString(5922))
 			_messageParts(1) = ListSamples.ReplaceWithFallback(_messageParts(1), StringTable.ReadString(566928), Format(ResidualValue, ""), "")
-			' This note reports the symmetric Deviation bounds in place of Config.Lower and
-			' Config.Upper. It keeps the same placeholders as the first note.
+			' This note reports the symmetric Deviation bounds in place of Config.LowerLimit and
+			' Config.UpperLimit. It keeps the same placeholders as the first note.
 			_messageParts(1) = ListSamples.ReplaceWithFallback(_messageParts(1), StringTable.ReadString(1004163), ListSamples.FormatNumberValue(((-Deviation / MidPoint) + 1) * 100, NumberFormat), "")
 			_messageParts(1) = ListSamples.ReplaceWithFallback(_messageParts(1), StringTable.ReadString(1004172), ListSamples.FormatNumberValue(((Deviation / MidPoint) + 1) * 100, NumberFormat), "")
 			_messageParts(1) = ListSamples.ReplaceWithFallback(_messageParts(1), StringTable.ReadString(912174), ListSamples.FormatNumberValue(((InnerValue / MidPoint) + 1) * 100, NumberFormat), "")

@@ -57,7 +57,7 @@ Partial Public NotInheritable Class DataEntryToolFrm
             ' Set so that the Shown handler fits the form height to the freshly built sheet.
             _isLoading = True
 
-            Call Reporting.ChartHelpers.AlignFormTo(Reporting.ChartHelpers.WindowTarget.RightSide, My.Forms.GrdFrm, Me)
+            Call Reporting.ChartHelpers.AlignFormTo(Reporting.ChartHelpers.WindowTarget.RightOf, My.Forms.GrdFrm, Me)
         Else
             _isLoading = False
             ' Compares the layout saved in OnFormClosing with the current one. A different field

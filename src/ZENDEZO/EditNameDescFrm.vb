@@ -114,7 +114,7 @@ Public NotInheritable Class EditNameDescFrm
         Dim ENDF As New EditNameDescFrm(Name, NameCaption, FormCaption)
         Reporting.ImageFactory.CenterControlG(ENDF, False)
 
-        Reporting.ChartHelpers.AlignFormTo(Reporting.ChartHelpers.WindowTarget.CenterOnParent, Form, ENDF)
+        Reporting.ChartHelpers.AlignFormTo(Reporting.ChartHelpers.WindowTarget.CenterOverParent, Form, ENDF)
 
         ' Only an OK result writes back to the ByRef arguments, trimmed of surrounding spaces.
         ' Cancel, Escape or closing the window leaves the caller's values unchanged.
@@ -137,7 +137,7 @@ Public NotInheritable Class EditNameDescFrm
         Dim ENDF As New EditNameDescFrm(Name, Description, NameCaption, DescCaption, FormCaption, MultilineDesc)
         Reporting.ImageFactory.CenterControlG(ENDF, False)
 
-        Reporting.ChartHelpers.AlignFormTo(Reporting.ChartHelpers.WindowTarget.CenterOnParent, Form, ENDF)
+        Reporting.ChartHelpers.AlignFormTo(Reporting.ChartHelpers.WindowTarget.CenterOverParent, Form, ENDF)
 
         If ENDF.ShowDialog() = DialogResult.OK Then
             Name = Trim(ENDF.TB_Name.Text)

@@ -11,7 +11,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
                                      ByRef owner As Form) As Boolean
 
         Dim Result As DialogResult
-        ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.CenterOnOwner, owner, Me)
+        ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.CenterOverParent, owner, Me)
         _isValidated = False
         _variableCount = variableIndex
 
@@ -33,7 +33,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
 
         Dim Result As DialogResult
         Dim SingleCondition As String
-        ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.CenterOnOwner, owner, Me)
+        ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.CenterOverParent, owner, Me)
         Me.Text = StringTable.ReadString(396438)
         StatusLabel.Text = StringTable.ReadString(396501)
         HintLabel.Text = StringTable.ReadString(396552)
@@ -71,7 +71,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
         Dim TopDiff As Integer
         Dim Result As DialogResult
         Dim SingleCondition As String
-        ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.CenterOnOwner, owner, Me)
+        ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.CenterOverParent, owner, Me)
         Me.Text = StringTable.ReadString(396993)
         StatusLabel.Text = StringTable.ReadString(397040) + ChartHelpers.TruncateToDefaultLength(GlobalSettings.ColumnNames(variableIndex), 40)
         StatusLabel.Text = StringTable.ReadString(397083)

@@ -350,7 +350,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
 #Region " Edit Value List "
     Private Sub AddValuesClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim LVForm As New FilterAddValsFrm
-        ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.CenterOnParent, Me, LVForm)
+        ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.CenterOverParent, Me, LVForm)
         If LVForm.ShowDialog = DialogResult.OK Then
             Dim V_Str = ApplyConditionValue(LVForm._filterText)
             SaveCurrentCondition()

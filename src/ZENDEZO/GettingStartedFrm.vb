@@ -24,7 +24,7 @@ Public NotInheritable Class GettingStartedFrm
             Me.Btn_Documentation.Image = ImageFactory.Bright(Me.Btn_Documentation.Image, 1.0, True)
 
             ImageFactory.ChangeColourScheme(Me, False)
-            ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.CenterOnParent, _parentForm, Me)
+            ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.CenterOverParent, _parentForm, Me)
             ' Any value other than 1 shows the box unchecked, replacing the designer's checked
             ' default.
             CheckBox_NoMoreMessage.Checked = (GlobalSettings.LicenseStatusCode = 1)

@@ -560,7 +560,7 @@ Partial Public NotInheritable Class GrdFrm
                     Dim FormSource As AppHost.FormFactory = AppHost.Forms
                     Dim OptForm As Form = FormSource.GetOptionsForm()
                     ' The options form is aligned to this window before it is stored and shown.
-                    ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.Optimization, OwnerForm, OptForm)
+                    ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.CenterOverParent, OwnerForm, OptForm)
                     FormSource.SetOptionsForm(CType(OptForm, OptionsFrm))
                     AppHost.Forms.GetOptionsForm().ShowDialog()
                     AppHost.Forms.GetOptionsForm().Dispose()

@@ -19,7 +19,7 @@ Public Class NoteFrm
         ImageFactory.PerformLayilCtrls(Me, False)
         Dim Factory As AppHost.FormFactory = AppHost.Forms
         Dim GrdForm As Form = Factory.GetGrdForm()
-        ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.Center, GrdForm, Me)
+        ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.CenterOverParent, GrdForm, Me)
         Factory.SetGrdForm(CType(GrdForm, GrdFrm))
         SetNote()
         FormLoaded = True

@@ -1189,7 +1189,7 @@ RepeatProcedure:
             ' The registration form is centred on this panel before it is stored back and shown,
             ' so it opens over the panel that made the request.
             Dim registrationForm As Form = AppHost.Forms.GetRegistrationForm()
-            ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.CenterParent, Me, registrationForm)
+            ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.CenterOverParent, Me, registrationForm)
             AppHost.Forms.SetRegistrationForm(registrationForm)
             AppHost.Forms.GetRegistrationForm().ShowPurchase()
         End If

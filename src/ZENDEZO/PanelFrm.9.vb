@@ -261,7 +261,7 @@ Partial Public NotInheritable Class PanelFrm
                 Dim OptionsForm As Form = AppHost.Forms.GetOptionsForm()
                 ' The options form is centred on this window before being shown modally, and it is
                 ' disposed as soon as the dialog closes.
-                ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.CenterParent, OwnerForm, OptionsForm)
+                ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.CenterOverParent, OwnerForm, OptionsForm)
                 AppHost.Forms.SetOptionsForm(CType(OptionsForm, OptionsFrm))
                 Dim tResult As System.Windows.Forms.DialogResult = AppHost.Forms.GetOptionsForm().ShowDialog()
                 AppHost.Forms.GetOptionsForm().Dispose()

@@ -37,7 +37,7 @@ Public NotInheritable Class SpreadCreateContrastFrm
             Define_Tag_Values()
         End If
 
-        ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.Right, My.Forms.GrdFrm, Me)
+        ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.RightOf, My.Forms.GrdFrm, Me)
         FormLoadCalled = True
     End Sub
 

@@ -12,7 +12,7 @@ Public Class SpreadSortFrm
         Call SetWinFormGrid(Me, False)
 
         Const nVars As Integer = 3
-        Call AlignFormTo(ChartHelpers.WindowTarget.Center, My.Forms.GrdFrm, Me)
+        Call AlignFormTo(ChartHelpers.WindowTarget.CenterOverParent, My.Forms.GrdFrm, Me)
 
         ' Only the Ascending radio of each pair is kept, because each pair sits in its own panel
         ' and Descending is the unchecked alternative.

@@ -56,7 +56,7 @@ Partial Public NotInheritable Class SpreadUnStackDataFrm
 
         ' Runs on every Load, outside the guard, so the form is placed to the right of the grid
         ' window each time.
-        ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.Right, My.Forms.GrdFrm, Me)
+        ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.RightOf, My.Forms.GrdFrm, Me)
 
         IsInitialized = True
         IsDirty = True

@@ -15,7 +15,7 @@ Partial Public NotInheritable Class TransformEditFrm
         Dim vDialogResult As DialogResult
         Dim vEntry As AppEnums.LogicEntry
         Dim vFrm As Form = Me
-        ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.Center, GrdFrm, vFrm)
+        ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.CenterOverParent, GrdFrm, vFrm)
 
         _selectedIndex = iSorted
 
@@ -72,7 +72,7 @@ Partial Public NotInheritable Class TransformEditFrm
 
         Dim vResult As String
 
-        ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.Center, iFormPrevious, Me)
+        ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.CenterOverParent, iFormPrevious, Me)
 
         _selectedVariable.Transform = iFormula
         Me.Text = iCaption

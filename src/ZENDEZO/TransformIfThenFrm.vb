@@ -63,7 +63,7 @@ Public NotInheritable Class TransformIfThenFrm
 
     Dim DResult As DialogResult
 
-    ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.Owner, OwnerForm, Me)
+    ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.CenterOverParent, OwnerForm, Me)
 
     DepVarElement = DepVar
 
@@ -109,7 +109,7 @@ Public NotInheritable Class TransformIfThenFrm
     ' SetupSpread, reads it to choose the layout, cell type and titles.
     Editable = True
 
-    ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.Owner, OwnerForm, Me)
+    ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.CenterOverParent, OwnerForm, Me)
 
     DepVarElement = DepVar
 
