@@ -283,6 +283,18 @@ Partial Module BarChartRenderer
         Second = 1
         Third = 2
         Fourth = 3
+        ' The names the forms and reports use for the same four kinds: the bar chart form treats
+        ' First alone, Third and Fourth together and Second apart (BarChartFrm.10, .16); reports
+        ' that open two plots pass First and Fourth (HeTable, Prop2StdInfer).
+        Extended = First
+        Standard = First
+        Grouped = Second
+        Paired = Third
+        Combined = Fourth
+        Count = First
+        Mean = Fourth
+        BoxPlot = First
+        _TextFloatChart = First
     End Enum
 
 End Module

@@ -333,7 +333,7 @@ Partial Module ChartBuilder
         If Plot.MeanPlaneXLine.Active <> 0 Or Plot.MeanPlaneXFill.Active <> _YesNo.No Then
             For Group = 1 To Plot.PlotData.NumGroups
 
-                Call ApplyMeanPlaneMarker(Group, AxisPlane.HorizontalBottom, Plot, Stats(Group), Chart.Axes(StandardAxis.PrimaryX))
+                Call ApplyMeanPlaneMarker(Group, AxisPlane.Middle, Plot, Stats(Group), Chart.Axes(StandardAxis.PrimaryX))
 
             Next
         End If
@@ -341,7 +341,7 @@ Partial Module ChartBuilder
         If Plot.MeanPlaneYLine.Active <> 0 Or Plot.MeanPlaneYFill.Active <> _YesNo.No Then
             For Group = 1 To Plot.PlotData.NumGroups
 
-                Call ApplyMeanPlaneMarker(Group, AxisPlane.Lateral, Plot, Stats(Group), Chart.Axes(StandardAxis.PrimaryY))
+                Call ApplyMeanPlaneMarker(Group, AxisPlane.Low, Plot, Stats(Group), Chart.Axes(StandardAxis.PrimaryY))
 
             Next
         End If
@@ -349,7 +349,7 @@ Partial Module ChartBuilder
         If Plot.MeanPlaneZLine.Active <> 0 Or Plot.MeanPlaneZFill.Active <> _YesNo.No Then
             For Group = 1 To Plot.PlotData.NumGroups
 
-                Call ApplyMeanPlaneMarker(Group, AxisPlane.DepthBack, Plot, Stats(Group), Chart.Axes(StandardAxis.Depth))
+                Call ApplyMeanPlaneMarker(Group, AxisPlane.Highest, Plot, Stats(Group), Chart.Axes(StandardAxis.Depth))
 
             Next
         End If

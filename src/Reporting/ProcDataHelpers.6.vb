@@ -41,7 +41,7 @@ Partial Module ProcDataHelpers
 
         Dim SB As System.Text.StringBuilder
         Dim Sep As String
-        Sep = Constants.vbTab
+        Sep = vbTab
 
         ' The clipboard is cleared first, so an empty result leaves it empty rather than holding
         ' older text.
@@ -65,7 +65,7 @@ Partial Module ProcDataHelpers
                     SB.Append(Sep)
                 End If
             Next
-            SB.Append(Constants.vbCrLf)
+            SB.Append(vbCrLf)
         End If
 
         For R = RowL To RowU
@@ -97,7 +97,7 @@ Partial Module ProcDataHelpers
                 ' No line break is added after the last row, so the text has no trailing empty
                 ' line.
                 If R < RowU Then
-                    SB.Append(Constants.vbCrLf)
+                    SB.Append(vbCrLf)
                 End If
             End If
         Next

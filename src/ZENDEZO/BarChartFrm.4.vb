@@ -41,7 +41,7 @@ Partial Public NotInheritable Class BarChartFrm
         ' plot data.
         Select Case BoxPlot.SPL.GraphicsInitType
             Case 0
-                Chart.UnhideColumns(FormType)
+                Chart.ResetToDefaults(FormType)
                 BarChartRenderer.FillBoxPlotData(Chart.AxisLimits, BoxPlot, Chart.PlotType)
                 SaveButton.Text = StringTable.ReadString(44165)
             Case 1
@@ -55,10 +55,10 @@ Partial Public NotInheritable Class BarChartFrm
                 ' The name from string 47331 is replaced with the workspace name before the
                 ' worksheet is set up.
                 If BoxPlot.InString = StringTable.ReadString(47331) Then
-                    Chart.UnhideColumns(FormType)
-                    BoxPlot.InString = Chart.GetWorkspaceName()
+                    Chart.ResetToDefaults(FormType)
+                    BoxPlot.InString = Chart.Serialize()
                 End If
-                Chart.SetupWorksheet(CInt(FormType), BoxPlot.InString)
+                Chart.LoadFromParts(CInt(FormType), BoxPlot.InString)
                 BarChartRenderer.FillBoxPlotData(Chart.AxisLimits, BoxPlot, Chart.PlotType)
                 SaveButton.Text = StringTable.ReadString(44165)
             Case 2
@@ -69,10 +69,10 @@ Partial Public NotInheritable Class BarChartFrm
                 End With
                 BoxPlot.SPL.MetaFileName = CurveFitting.GenerateUniqueName(StringTable.ReadString(47352))
                 If BoxPlot.InString = StringTable.ReadString(47331) Then
-                    Chart.UnhideColumns(FormType)
-                    BoxPlot.InString = Chart.GetWorkspaceName()
+                    Chart.ResetToDefaults(FormType)
+                    BoxPlot.InString = Chart.Serialize()
                 End If
-                Chart.SetupWorksheet(CInt(FormType), BoxPlot.InString)
+                Chart.LoadFromParts(CInt(FormType), BoxPlot.InString)
                 OrangeSlot2.Visible = False
                 ThirdHeadingLine.Visible = False
                 SaveButton.Text = StringTable.ReadString(47361)

@@ -160,7 +160,7 @@ Partial Public Class ProbPlotFrm
 		' saved. Axis 0 keeps its saved scale, which is bound just above.
 		_probPlot.Axis(2).Scale = 1
 		_probPlot.Axis(3).Scale = 1
-		_probPlot.PPP.AxisScale = 1
+		_probPlot.ProbParams.AxisScale = 1
 
 		' The panel shifts subtract from the current Top, so they must run only on the first load.
 		' On a reopen the distribution panel is already hidden and the others are already moved;
@@ -178,10 +178,10 @@ Partial Public Class ProbPlotFrm
 		Else
 			distributionList = StringTable.ReadString(319715)
 			' For example, a Distribution of 1 selects the first method in the list.
-			Call BindComboBoxIndex(MethodComboBox, distributionList, _probPlot.PPP.Distribution - 1)
+			Call BindComboBoxIndex(MethodComboBox, distributionList, _probPlot.ProbParams.Distribution - 1)
 			' Only distributions 5 and 6 enable SummaryPanel, and each has its own status text.
 			' Every other value disables SummaryPanel and shows the common text.
-			Select Case _probPlot.PPP.Distribution
+			Select Case _probPlot.ProbParams.Distribution
 				Case 5
 					SummaryPanel.Enabled = True
 					StatusLabel.Text = StringTable.ReadString(318884)
@@ -195,7 +195,7 @@ Partial Public Class ProbPlotFrm
 			' The shape parameter is bound by text, so a saved value missing from the list still
 			' shows as typed.
 			shapeList = StringTable.ReadString(319842) 'shape parm
-			Call BindComboBoxText(ScaleComboBox, shapeList, _probPlot.PPP.ShapeParm)
+			Call BindComboBoxText(ScaleComboBox, shapeList, _probPlot.ProbParams.ShapeParm)
 		End If
 
 		regLineList = StringTable.ReadString(320018) 'reg line is option1
@@ -203,7 +203,7 @@ Partial Public Class ProbPlotFrm
 		Call BindComboBoxIndex(DropDownRegLineType, regLineList, _probPlot.RegLine.Option1)
 
 		confLevelList = StringTable.ReadString(320152) 'con level
-		Call BindComboBoxText(SortComboBox, confLevelList, _probPlot.PPP.Prcntc)
+		Call BindComboBoxText(SortComboBox, confLevelList, _probPlot.ProbParams.Prcntc)
 
 		minList = StringTable.ReadString(59688)
 		' Axis 3 and axis 0 share each hold list. Each axis keeps its own MinHold and MaxHold
@@ -562,8 +562,8 @@ Partial Public Class ProbPlotFrm
 		Call BindSpinBox(SpinBox2, _probPlot.Legend.ShiftV)
 		Call BindSpinBox(SpinBox12, _probPlot.Legend.ShiftH)
 
-		Call BindSpinBox(SpinAlphaPL, _probPlot.CLInd.Alpha)
-		Call BindSpinBox(SpinNumCalc, _probPlot.CLInd.NumCalcs)
+		Call BindSpinBox(SpinAlphaPL, _probPlot.ConfLineIndicator.Alpha)
+		Call BindSpinBox(SpinNumCalc, _probPlot.ConfLineIndicator.NumCalcs)
 
 		Call FillLineItems()
 		Call ApplyLegendSymbolCount()
@@ -580,7 +580,7 @@ Partial Public Class ProbPlotFrm
 		Call BindCheckBox(NcCheckBoxOne, PanelControl46, _probPlot.RegLine.Active)
 		Call BindCheckBox(NcCheckBoxThree, PanelControl45, _probPlot.ResidLine.Active)
 
-		Call BindCheckBox(NcCheckBoxTwo, PanelControl44, _probPlot.CLInd.Active)
+		Call BindCheckBox(NcCheckBoxTwo, PanelControl44, _probPlot.ConfLineIndicator.Active)
 
 		Call BindButton(PlotButton07)
 		Call BindButton(PlotButton09)

@@ -355,9 +355,9 @@ Partial Public NotInheritable Class ProbPlotFrm
         ' Which global setting the check box drives depends on the plot type. For other types the
         ' check box changes nothing.
         Select Case _inputData.SPL.GraphicsInitType
-            Case AxisLabelRenderer.InitGraphicType.ProbPlotType, AxisLabelRenderer.InitGraphicType.QQPlotType
+            Case Enums._GraphicsInitType.None, Enums._GraphicsInitType.PanelFrmNoData
                 GlobalSettings.IsPrinting = CheckCancelInteractive.Checked
-            Case AxisLabelRenderer.InitGraphicType.ProbStaQQPlotType
+            Case Enums._GraphicsInitType.PanelFrmData
                 GlobalSettings.IsSaved = CheckCancelInteractive.Checked
         End Select
 

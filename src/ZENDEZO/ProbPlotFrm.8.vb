@@ -677,7 +677,7 @@ Partial Public NotInheritable Class ProbPlotFrm
                 Case NcCheckBoxTwo.Name
                     chk = NcCheckBoxTwo
                     pan = PanelControl44
-                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.CLInd.Active)
+                    PlotRenderer3.ToggleControlAndFlag(chk, pan, _probPlot.ConfLineIndicator.Active)
                     PanelControl44 = CType(pan, PanelNC)
                     NcCheckBoxTwo = CType(chk, CheckBoxNC)
                     FillLineItems()

@@ -322,7 +322,7 @@ Partial Public NotInheritable Class ProbPlotFrm
                     LoadLineEdit("Residual Line", _probPlot.ResidLine.Line, _probPlot.ResidLine.LineAddEnds, True, "", Enums._SourceType.Symbols, SymbolLineDefault(_probPlot.Symbols), FormTypeIndex, False, 0)
                 Case BtnCLInd.Name
                     _operationCode = 604
-                    LoadLineEdit("CL Ind", _probPlot.CLInd.Line, _probPlot.CLInd.LineAddEnds, True, "", Enums._SourceType.Symbols, SymbolLineDefault(_probPlot.Symbols), FormTypeIndex, False, 0)
+                    LoadLineEdit("CL Ind", _probPlot.ConfLineIndicator.Line, _probPlot.ConfLineIndicator.LineAddEnds, True, "", Enums._SourceType.Symbols, SymbolLineDefault(_probPlot.Symbols), FormTypeIndex, False, 0)
                 ' Line(1..NumLines) hold the plot lines. The new line spans the reference range of
                 ' axis 2 in X and axis 0 in Y, stored as strings.
                 Case BtnAddLine.Name 'Add to the Plot
