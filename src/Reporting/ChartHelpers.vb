@@ -420,7 +420,7 @@ Module ChartHelpers
                             If ProcDataHelpers.IsDateValue(PtArray(ival).X) Then
                                 ' Date values are ranked by their OLE date number, so they sort by
                                 ' time rather than by text.
-                                SPA(ival) = CDate(PtArray(ival).X).ToOADate()
+                                SPA(ival) = Date.FromOADate(PtArray(ival).X).ToOADate()
                             Else
                                 SPA(ival) = PtArray(ival).X
                                 LateArgs = New Object() {SPA(ival)}
@@ -433,7 +433,7 @@ Module ChartHelpers
                     Case 2
                         For ival = 1 To N
                             If ProcDataHelpers.IsDateValue(PtArray(ival).Y) Then
-                                SPA(ival) = CDate(PtArray(ival).Y).ToOADate()
+                                SPA(ival) = Date.FromOADate(PtArray(ival).Y).ToOADate()
                             Else
                                 SPA(ival) = PtArray(ival).Y
                                 LateArgs = New Object() {SPA(ival)}
@@ -446,7 +446,7 @@ Module ChartHelpers
                     Case Else
                         For ival = 1 To N
                             If ProcDataHelpers.IsDateValue(PtArray(ival).Z) Then
-                                SPA(ival) = CDate(PtArray(ival).Z).ToOADate()
+                                SPA(ival) = Date.FromOADate(PtArray(ival).Z).ToOADate()
                             Else
                                 SPA(ival) = PtArray(ival).Z
                                 LateArgs = New Object() {SPA(ival)}

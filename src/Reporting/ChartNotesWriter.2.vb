@@ -74,7 +74,7 @@ Partial Friend NotInheritable Class ChartNotesWriter
 
             _parameters.SubgroupType = CInt(PanelObjects(225).V(0)) ' is Subgroup Var ( or Constant)
 
-            If _parameters.SubgroupType = SpecType.Variable Then
+            If _parameters.SubgroupType = ZENDEZO.Enums._QCStagesSpecType.Var Then
                 _parameters.SubgroupVar = SpecParser.ParseSingleIndex(0, PanelObjects(209).V(0))
                 ReDim _tertiaryFactors(1)
                 ProcDataHelpers.InitializeFactors(PanelObjects(209).V(0), 0, 0, _windowSize, _tertiaryFactors)
@@ -180,7 +180,7 @@ Partial Friend NotInheritable Class ChartNotesWriter
             ' Staged input ignores the keep/remove-one cells. CalcRows.Method is overwritten with
             ' a stage method, and the row filter comes from cell 241 instead.
             _parameters.CalcRows.RowKeepMethod = CInt(PanelObjects(241).V(0))
-            If _parameters.StagesSpecType = SpecType.Variable Then
+            If _parameters.StagesSpecType = ZENDEZO.Enums._QCStagesSpecType.Var Then
                 _parameters.StageVar = SpecParser.ParseSingleIndex(0, PanelObjects(227).V(0))
                 ReDim _blockFactors(1)
                 ProcDataHelpers.InitializeFactors(PanelObjects(227).V(0), 0, 0, _startIndex, _blockFactors)
@@ -450,7 +450,7 @@ Partial Friend NotInheritable Class ChartNotesWriter
         ' Single-column input takes its row count from the subgroup column when one is given,
         ' otherwise from the response column. This replaces the maximum found above.
         If _parameters.InputType = 0 Then
-            If _parameters.SubgroupType = SpecType.Variable Then
+            If _parameters.SubgroupType = ZENDEZO.Enums._QCStagesSpecType.Var Then
                 _printFontSize = ProcDataHelpers.FindLastFilledRow(_parameters.SubgroupVar, _reportColumnsPerPage)
             Else
                 _printFontSize = ProcDataHelpers.FindLastFilledRow(_parameters.RespVar, _reportColumnsPerPage)
@@ -604,7 +604,7 @@ Partial Friend NotInheritable Class ChartNotesWriter
             End If
         Else
             _parameters.CalcRows.RowKeepMethod = CInt(PanelObjects(246).V(0))
-            If _parameters.StagesSpecType = SpecType.Variable Then
+            If _parameters.StagesSpecType = ZENDEZO.Enums._QCStagesSpecType.Var Then
                 _parameters.StageVar = SpecParser.ParseSingleIndex(0, PanelObjects(227).V(0))
                 ReDim _blockFactors(1)
                 ProcDataHelpers.InitializeFactors(PanelObjects(227).V(0), 0, 0, _startIndex, _blockFactors)

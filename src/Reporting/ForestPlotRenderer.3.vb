@@ -238,7 +238,7 @@ Partial Module ForestPlotRenderer
                     Case 2
 
                     Case 3
-                        AxisScaling.AddMinorTicksFromList(axis)
+                        AxisScaling.SetExplicitMinorTicks(axis)
                 End Select
 
             Case 2

@@ -240,7 +240,7 @@ Partial Module HistogramAxis
                     Case 0, 1
                         AxisScaling.AddMinorTicks(Axs)
                     Case 3
-                        AxisScaling.LMinorRefInterval(Axs)
+                        AxisScaling.SetExplicitMinorTicks(Axs)
                 End Select
             Case 2
                 fltWidest = 0.0#
@@ -300,7 +300,7 @@ Partial Module HistogramAxis
                     Axs.Ref.LabWidth = bFloat + fltWidest
                     Axs.Ref.LabHeight = bFloat2
                 End If
-                AxisScaling.LogMinorCalc(Axs)
+                AxisScaling.AddLogMinorTicks(Axs)
         End Select
     End Sub
     Public Sub DrawMeanLines(ByVal D As LineFillType, ByVal HP As HistoParmsType, ByVal MP As MetaType, ByRef G As Graphics)

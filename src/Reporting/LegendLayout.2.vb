@@ -29,10 +29,10 @@ Partial Module LegendLayout
 							Case e_LgdLbl_Sym_DispType.LblNSymb, e_LgdLbl_Sym_DispType.LblAndSymb
 								' With group symbols hidden, raw-data symbols are tried first,
 								' then Y error bars, then X error bars.
-								If plot.Symbols.ShowSymbols = e_ShowChoice.eNo Then
-									If plot.RawDataSymbols.ShowSymbols = e_ShowChoice.eYes Then
+								If plot.Symbols.ShowSymbols = ZENDEZO.Enums._YesNo.No Then
+									If plot.RawDataSymbols.ShowSymbols = ZENDEZO.Enums._YesNo.Yes Then
 										useRawSymbols = True
-									ElseIf plot.YErrBar.ShowErrorBars = e_ShowChoice.eYes Then
+									ElseIf plot.YErrBar.ShowErrorBars = ZENDEZO.Enums._YesNo.Yes Then
 										plot.Legend.GLabSymDisplayType = e_LgdLbl_Sym_DispType.LblAndSymb
 										Select Case plot.YErrBar.Line.Line.FormatSource
 											' Group format source: the symbols keep their own
@@ -57,7 +57,7 @@ Partial Module LegendLayout
 													End With
 												Next groupIndex
 										End Select
-									ElseIf plot.XErrBar.ShowErrorBars = e_ShowChoice.eYes Then
+									ElseIf plot.XErrBar.ShowErrorBars = ZENDEZO.Enums._YesNo.Yes Then
 										plot.Legend.GLabSymDisplayType = e_LgdLbl_Sym_DispType.LblAndSymb
 										Select Case plot.XErrBar.Line.Line.FormatSource
 											Case ZENDEZO.Enums._ObjectFormatSource.Group

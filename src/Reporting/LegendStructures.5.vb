@@ -259,7 +259,7 @@ Partial Module LegendStructures
          If (P <= 2) Then
             Version = 0
             Active = 0
-            Tick.Deserialize(CGlobalTickCaption)
+            Tick.Deserialize(StringTable.ReadString(50523))
          Else
             Max = 0
             Max += 1
@@ -542,7 +542,7 @@ Partial Module LegendStructures
          ' does, so they keep whatever the structure held before.
          If (P <= 8) Then
             Version = 0
-            BarWidth.Parse(CGlobalTickCaption)
+            BarWidth.Parse(StringTable.ReadString(50523))
             DensityPercent = 5.0
             DSum = 0.0
             MaxDensity = 5.0
