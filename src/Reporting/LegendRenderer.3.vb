@@ -201,7 +201,7 @@ Namespace Reporting
             ReDim DensityValues(0, 0)
 
             If ViolinPlot.Density.ShowDensity <> 0 Then
-                Call BorderRenderer.LoadDensities(ViolinPlot.PD.PointCount, ViolinPlot.PD.NumGroups, AxisValue, AxisGroup, AxisGroup1, DensityValues, TraceDetails)
+                Call BorderRenderer.BuildDensityArray(ViolinPlot.PD.PointCount, ViolinPlot.PD.NumGroups, AxisValue, AxisGroup, AxisGroup1, DensityValues, TraceDetails)
 
                 'Normalize KDE to max(density)=1
                 Dim g As Integer

@@ -886,7 +886,7 @@ Partial Module PlotFrameLayout
 								Continue For
 							End If
 
-							BorderRenderer.DrawBorders(plot, points, gr)
+							BorderRenderer.DrawBorderPlots(plot, points, gr)
 
 
 						Case 5

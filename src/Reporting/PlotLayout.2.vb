@@ -1190,7 +1190,7 @@ Partial Module PlotLayout
                                BA.BorderHistoHort.Active +
                                BA.BorderDTraceHort.Active Then bBorder = True
                             If bBorder Then
-                                BorderRenderer.BAPlotBorders(BA, PA, g1)
+                                BorderRenderer.DrawBorderPlots(BA, PA, g1)
                             End If
                         Case 5      ' x axis reference labels
                             If BA.Axis(2).Ref.Active Then ChartRenderer2.DrawAxisLabels(BA.Axis(2), g1, False)

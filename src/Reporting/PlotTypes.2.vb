@@ -907,7 +907,7 @@ Namespace Reporting
                                 If plot.BorderDotVert.Active + plot.BorderBoxVert.Active + plot.BorderHistoVert.Active + plot.BorderDTraceVert.Active <> 0 Then show = True
                                 If plot.BorderDotHort.Active + plot.BorderBoxHort.Active + plot.BorderHistoHort.Active + plot.BorderDTraceHort.Active <> 0 Then show = True
                                 If Not show Then Continue For
-                                BorderRenderer.PrintBorderBoxes(plot, points, gr)
+                                BorderRenderer.DrawBorderPlots(plot, points, gr)
                             Case 5
                                 If plot.Axis(2).Ref.Active <> 0 Then ChartRenderer2.DrawAxisLabels(plot.Axis(2), gr, False)
                                 If plot.Axis(3).Ref.Active <> 0 Then ChartRenderer2.DrawAxisLabels(plot.Axis(3), gr, False)
