@@ -52,7 +52,7 @@ Partial Friend NotInheritable Class FitReportWriter
         fit.BT.RandomSeed = SpecialFunctions.ToDouble2(panelObjs(63).V(0))
         ' Seeding can report a problem through fit.FormError. Returning here means no variables,
         ' model or limits are read.
-        RandomSource.InitializeRandom(fit.BT.RandomSeed, fit.BT.SeedWasGenerated, fit.FormError)
+        TextBuilder.InitializeRandom(fit.BT.RandomSeed, fit.BT.SeedWasGenerated, fit.FormError)
         If fit.FormError <> "" Then
             Exit Sub
         End If

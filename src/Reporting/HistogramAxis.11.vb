@@ -365,7 +365,7 @@ Partial Module HistogramAxis
                 Faces = 1
                 Histo.Border.Line.Configure(_ObjectNumType.One, _LineDirection.Horizontal, 2, Color.Black)
                 Histo.Border.LineAddEnds.Initialize(0)
-                Histo.FillG.Group(0).Fill.Initialize(Color.Yellow)
+                Histo.FillG.Group(0).Fill.Reset(Color.Yellow)
                 Histo.FillG.Group(0).Transparency = 70
                 HistoScale = 2
                 HistoType = 0
@@ -543,7 +543,7 @@ Partial Module HistogramAxis
             ActiveLine = 0
             Border.Line.Configure(_ObjectNumType.One, _LineDirection.Diagonal, 2, Color.DarkRed)
             Border.LineAddEnds.Initialize(0)
-            FillG.Group(0).Fill.Initialize(Color.LightSalmon)
+            FillG.Group(0).Fill.Reset(Color.LightSalmon)
             FillG.Group(0).Transparency = 0
         End Sub
     End Structure

@@ -614,7 +614,7 @@ Namespace Reporting
                 PopNumberOperand(X, v1, g_fAns, iVersion, S, dA)
                 If iVersion = 0 Then
                     Try
-                        dA = Day(Date.FromOADate(S))
+                        dA = DateAndTime.Day(Date.FromOADate(S))
                     Catch ex As Exception
                         dA = -1.7E+308
                     End Try

@@ -18,7 +18,7 @@ Module LifeTableCalculator
             Exit Sub
         End If
 
-        Call RandomSource.InitializeRandom(KM.RandomSeed, KM.SeedWasGenerated, KM.FormError)
+        Call TextBuilder.InitializeRandom(KM.RandomSeed, KM.SeedWasGenerated, KM.FormError)
         If KM.FormError <> "" Then Exit Sub
 
         Dim ClonedKM As Object = KM.Clone()
