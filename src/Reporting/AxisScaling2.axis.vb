@@ -26,5 +26,6 @@ Partial Module AxisScaling2
         Next link
     End Sub
 
+
 End Module
 End Namespace

@@ -1,7 +1,7 @@
 Namespace Reporting
 Partial Friend NotInheritable Class CorrelationAnalysis
 
-   Private Sub WriteDendrogram(ByRef section As Integer, ByVal reportOption As Integer, ByVal titles() As String, ByRef dendro As AnalysisModels.DblDendro1Type, ByRef report As Reporting2.HeType)
+   Friend Shared Sub WriteDendrogram(ByRef section As Integer, ByVal reportOption As Integer, ByVal titles() As String, ByRef dendro As AnalysisModels.DblDendro1Type, ByRef report As Reporting2.HeType)
       Dim values() As Object
       Dim noteText As String
       Dim clusterIds() As Integer

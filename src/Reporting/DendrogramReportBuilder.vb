@@ -72,7 +72,7 @@ Namespace Reporting
 			AxisScaling2.PrepareStandardizedMatrix(DblDendro(0), Parms(0))
 			AutoReportModule.ResetDocumentState(He)
 
-			AxisScaling2.WriteStage(0, DblDendro(0), He)
+			CorrelationAnalysis.WriteDendrogram(0, 0, New String(43) {}, DblDendro(0), He)
 			' Each slot is cloned from slot 0, so both start with the loaded settings; only slot 2
 			' gets the overrides below.
 			DblDendro(1) = DblDendro(0).Clone
@@ -258,16 +258,16 @@ Namespace Reporting
 			' The flags of the row dendrogram govern both tables; the variable tables are written
 			' before the row tables.
 			If DblDendro(1).ShowClusters = 1 Then 'Show the clusters
-				AxisScaling2.WriteStage(2, DblDendro(2), He)
-				AxisScaling2.WriteStage(2, DblDendro(1), He)
+				CorrelationAnalysis.WriteDendrogram(2, 0, New String(43) {}, DblDendro(2), He)
+				CorrelationAnalysis.WriteDendrogram(2, 0, New String(43) {}, DblDendro(1), He)
 			End If
 			If DblDendro(1).ShowLinkages = 1 Then
-				AxisScaling2.WriteStage(3, DblDendro(2), He)
-				AxisScaling2.WriteStage(3, DblDendro(1), He)
+				CorrelationAnalysis.WriteDendrogram(3, 0, New String(43) {}, DblDendro(2), He)
+				CorrelationAnalysis.WriteDendrogram(3, 0, New String(43) {}, DblDendro(1), He)
 			End If
 			If DblDendro(1).ShowDistances = 1 Then
-				AxisScaling2.WriteStage(4, DblDendro(2), He)
-				AxisScaling2.WriteStage(4, DblDendro(1), He)
+				CorrelationAnalysis.WriteDendrogram(4, 0, New String(43) {}, DblDendro(2), He)
+				CorrelationAnalysis.WriteDendrogram(4, 0, New String(43) {}, DblDendro(1), He)
 			End If
 			ChartHelpers.PollForCancel()
 			AxisScaling2.ReportClusters(DblDendro(1), He, PanelFrmPtr, PanelObjPtr)
