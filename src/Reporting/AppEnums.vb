@@ -559,7 +559,7 @@ Partial Module AppEnums
     Public Structure ColumnLayout
         Public Row, Column, Index, Count As Integer
         Public Left, Top, Width, Height As Integer
-        Public Values4() As ColumnInfo
+        Public Values4() As Values.ValueType
     End Structure
 
     ''' <summary>One value of a listed row: its variable, kind and whether it is missing.</summary>

@@ -18,7 +18,7 @@ Namespace Reporting
         End Property
 
         ''' <summary>The screen settings of the user, kept in CurrentUserInfo (IsHighDpi is read there too).</summary>
-        Public ReadOnly Property DpiOptions As Reporting2.ResultPoint
+        Public ReadOnly Property DpiOptions As Reporting2.UserInfo
             Get
                 Return CurrentUserInfo
             End Get
