@@ -7,8 +7,8 @@ Partial Friend NotInheritable Class ChartCalculator2
     ''' a message in _dataFilePath and returning early.
     ''' </summary>
     Private Sub CalculateChartData()
-        MakeUnionRows(_chartParams.RowStop, _chartParams.CalcRows)
-        MakeUnionRows(_chartParams.RowStop, _chartParams.ChartRows)
+        ControlChartRules.SetRowRange(_chartParams.RowStop, _chartParams.CalcRows)
+        ControlChartRules.SetRowRange(_chartParams.RowStop, _chartParams.ChartRows)
 
         With _chartParams
 
