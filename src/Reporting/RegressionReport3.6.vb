@@ -79,7 +79,7 @@ Namespace Reporting
 
                 .Loess.P = P(93).V(0) + 1
                 .Loess.NumIters = P(94).V(0)
-                LoadCtlWithIntOrRealString(P(92).V(0), .Loess.Frac, ReturnCode)
+                SpecialFunctions.ReadNumber(P(92).V(0), .Loess.Frac, ReturnCode)
                 ' The panel gives a percentage, so 30 becomes 0.3. Values outside (0, 1) are
                 ' clamped, so 0 becomes 0.1 and 100 becomes 0.9.
                 .Loess.Frac = .Loess.Frac / 100.0#
