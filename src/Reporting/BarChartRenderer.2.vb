@@ -189,9 +189,9 @@ Partial Module BarChartRenderer
                 If posSum <> -1.7E+308 Then prevPosSum = posSum
                 If negSum <> -1.7E+308 Then prevNegSum = negSum
                 dataIndex = chart.BoxData.iGroup(groupIndex, subgroup)
-                dataFill = AxisHelper.LimitIndex(dataIndex, 100)
-                groupFill = AxisHelper.LimitIndex(groupIndex, 100)
-                fillGroup = AxisHelper.LimitIndex(subgroup, 100)
+                dataFill = AxisHelper.CycleGroupIndex(dataIndex, 100)
+                groupFill = AxisHelper.CycleGroupIndex(groupIndex, 100)
+                fillGroup = AxisHelper.CycleGroupIndex(subgroup, 100)
                 ' With one factor, colours follow the group rather than the subgroup.
                 If chart.NumFactors = 1 Then fillGroup = groupFill
                 Select Case chart.BarS.Stack
@@ -412,7 +412,7 @@ Partial Module BarChartRenderer
                             If .Loaded Then
                                 withinFill = .FillGrp(1)
                                 withinCount = withinCount + 1
-                                ChartRenderer2.SetConnectPoint(withinPoints(withinCount), chart.Meta.Rotated, .X, .Y(3), withinMinMax)
+                                ChartRenderer2.SetPoint(withinPoints(withinCount), chart.Meta.Rotated, .X, .Y(3), withinMinMax)
                             End If
                         End With
                     Next withinSub
@@ -439,7 +439,7 @@ Partial Module BarChartRenderer
                                 ' With one factor, every between-group line uses fill group 1.
                                 If chart.NumFactors = 1 Then betweenFill = 1 Else betweenFill = .FillGrp(2)
                                 betweenCount = betweenCount + 1
-                                ChartRenderer2.SetConnectPoint(betweenPoints(betweenCount), chart.Meta.Rotated, .X, .Y(3), betweenMinMax)
+                                ChartRenderer2.SetPoint(betweenPoints(betweenCount), chart.Meta.Rotated, .X, .Y(3), betweenMinMax)
                             End If
                         End With
                     Next betweenGroup
@@ -499,7 +499,7 @@ Partial Module BarChartRenderer
                     If inRange Then
                         ' With one factor, the symbol colour follows the first grouping; otherwise
                         ' it follows the second.
-                        If chart.NumFactors = 1 Then fillGroup = AxisHelper.LimitIndex(grp1, 100) Else fillGroup = AxisHelper.LimitIndex(grp2, 100)
+                        If chart.NumFactors = 1 Then fillGroup = AxisHelper.CycleGroupIndex(grp1, 100) Else fillGroup = AxisHelper.CycleGroupIndex(grp2, 100)
                         AxisHelper.DrawSymbolGroup(fillGroup, chart.BarS.SymGroups, chart.BarS.FillGroups, symbolX, symbolY, chart.Meta, canvas)
                     End If
                 End If

@@ -131,7 +131,7 @@ Partial Module ContourRenderer
                     screenY = .Weights(pointIndex) * _
                     plot.Meta.Slope(plot.Meta.YAxisIndex) + plot.Meta.Intercept(plot.Meta.YAxisIndex)
                     With points(pointIndex - 1)
-                        Call ChartRenderer2.c1835cef61f8e9f4cef9b9c541e32cb65(points(pointIndex - 1), False, CInt(screenX), CInt(screenY), minMax)
+                        Call ChartRenderer2.SetPoint(points(pointIndex - 1), False, CInt(screenX), CInt(screenY), minMax)
                     End With
                 Next pointIndex
                 ' A closed line gets its first point added again at the end. Example: 5 points
@@ -144,7 +144,7 @@ Partial Module ContourRenderer
                     screenY = .Weights(1) * _
                     plot.Meta.Slope(plot.Meta.YAxisIndex) + plot.Meta.Intercept(plot.Meta.YAxisIndex)
                     With points(lastIndex)
-                        Call ChartRenderer2.c1835cef61f8e9f4cef9b9c541e32cb65(points(lastIndex), False, CInt(screenX), CInt(screenY), minMax)
+                        Call ChartRenderer2.SetPoint(points(lastIndex), False, CInt(screenX), CInt(screenY), minMax)
                     End With
                 End If
                 ' lastIndex is the upper bound of points, not the number of points.
@@ -228,7 +228,7 @@ Partial Module ContourRenderer
                     ' Automatic decimals are worked out from the z-axis range, because the label
                     ' shows a z level.
                     If labels.Format.DecimalsAuto Then
-                        Call AxisHelper.cf2e8f0998f3da77217df2b32b7519708(zAxis.Ref.Minimum, zAxis.Ref.Maximum, labels.Format)
+                        Call AxisHelper.SetAutoDecimals(zAxis.Ref.Minimum, zAxis.Ref.Maximum, labels.Format)
                     Else
                         labels.Format.NumDecimals = labels.Format.NumCustomDecimals
                     End If
@@ -295,7 +295,7 @@ Partial Module ContourRenderer
                     ' pixels.
                     textLine.ShiftV(0) = CInt(shiftV + offsetV)
                     textLine.ShiftH(0) = CInt(shiftH + offsetH)
-                    Call AxisHelper.c91edc023c8713eca30cfd74c62a08424(False, textLine, yAxis, xAxis, meta, gr)
+                    Call AxisHelper.DrawComment(False, textLine, yAxis, xAxis, meta, gr)
                 End If
             End With
         End If
@@ -329,7 +329,7 @@ Partial Module ContourRenderer
                             screenY = .Weights(pointIndex) * _
                             plot.Meta.Slope(plot.Meta.YAxisIndex) + plot.Meta.Intercept(plot.Meta.YAxisIndex)
                             With points(pointIndex - 1)
-                                Call ChartRenderer2.c1835cef61f8e9f4cef9b9c541e32cb65(points(pointIndex - 1), False, CInt(screenX), CInt(screenY), minMax)
+                                Call ChartRenderer2.SetPoint(points(pointIndex - 1), False, CInt(screenX), CInt(screenY), minMax)
                             End With
                         Next pointIndex
                         ' A closed polyline repeats its first point, the same way as in
@@ -342,7 +342,7 @@ Partial Module ContourRenderer
                             screenY = .Weights(1) * _
                             plot.Meta.Slope(plot.Meta.YAxisIndex) + plot.Meta.Intercept(plot.Meta.YAxisIndex)
                             With points(lastIndex)
-                                Call ChartRenderer2.c1835cef61f8e9f4cef9b9c541e32cb65(points(lastIndex), False, CInt(screenX), CInt(screenY), minMax)
+                                Call ChartRenderer2.SetPoint(points(lastIndex), False, CInt(screenX), CInt(screenY), minMax)
                             End With
                         End If
                         ReDim pointTypes(lastIndex)
@@ -355,7 +355,7 @@ Partial Module ContourRenderer
                         ' Each area is filled under the current clip and only then excluded. Later
                         ' groups therefore paint only outside the areas already filled, so the
                         ' loop order decides which fill shows where areas overlap.
-                        Call AxisHelper.c1085ef0b956d427e8181e3930777d000(0, 0, plot.ContourLines.Line.Group(.Kind).Fill, lastIndex, points, minMax, gr)
+                        Call AxisHelper.DrawFilledPolygon(0, 0, plot.ContourLines.Line.Group(.Kind).Fill, lastIndex, points, minMax, gr)
                         path = New Drawing2D.GraphicsPath(points, pointTypes)
                         clipRegion = New Region(path)
                         ' The exclusions stay on gr after this sub returns, so later drawing on gr
