@@ -496,7 +496,7 @@ Partial Public NotInheritable Class GSOnePropSM
         Next
 
         _lookCount = _looks(0).NumStages
-        ComputeSigmaArrays()
+        ComputeStageInformation()
         InterimLook = _looks(0).NumStagesData
         _lastLook = InterimLook
         ComputeInformationLevels()

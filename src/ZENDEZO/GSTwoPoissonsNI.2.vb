@@ -553,7 +553,7 @@ Namespace ZENDEZO
             Next
 
             MaxStage = _looks(0).NumStages
-            PrepareStageData()
+            ComputeStageStatistics()
             MaxIterations = _looks(0).NumStagesData
             MarginTop = MaxIterations
             ComputeInformation()
