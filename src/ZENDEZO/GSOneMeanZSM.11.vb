@@ -58,8 +58,8 @@ Partial Public NotInheritable Class GSOneMeanZSM
 		SpParms.EditInteractive = _panelItems(oi).V(0)
 		SpParms.Overlay = 0
 		SpParms.Labels.XVar = "n1"
-		SpParms.Labels.YVar = TRow
-		SpParms.Labels.LabelT = TRow
+		SpParms.Labels.YVar = "TRow"
+		SpParms.Labels.LabelT = "TRow"
 		SpParms.DataLabelVar = 0
 		SpParms.Labels.LabelX = SpParms.Labels.XVar
 		SpParms.Labels.LabelY = SpParms.Labels.YVar
@@ -217,8 +217,8 @@ Partial Public NotInheritable Class GSOneMeanZSM
 		SpParms.EditInteractive = _panelItems(oi).V(0)
 		SpParms.Overlay = 0
 		SpParms.Labels.XVar = "Info_info"
-		SpParms.Labels.YVar = TRow
-		SpParms.Labels.LabelT = TRow
+		SpParms.Labels.YVar = "TRow"
+		SpParms.Labels.LabelT = "TRow"
 		SpParms.DataLabelVar = 0
 		SpParms.Labels.LabelX = SpParms.Labels.XVar
 		SpParms.Labels.LabelY = SpParms.Labels.YVar

@@ -160,7 +160,7 @@ Partial Public NotInheritable Class GSOnePropNI
         If TopLook > 0 Then                    ' Are there cases to put out.
             SP.NumRows = TopLook
             pvsw = 1
-            PlotFrameLayout.DrawPlot(pvsw, SP, P, GroupSequential.NumPlots1, GroupSequential.WmfName1, _panelObjects(pcgs1).V(0), _panelForm)
+            PlotFrameLayout.AppendOutputAndPlot(pvsw, SP, P, GroupSequential.NumPlots1, GroupSequential.WmfName1, _panelObjects(pcgs1).V(0), _panelForm)
         End If
 
         Exit Sub
@@ -311,7 +311,7 @@ Partial Public NotInheritable Class GSOnePropNI
         If TopLook > 0 Then                    ' Are there cases to put out.
             SP.NumRows = TopLook
             pvsw = 2
-            PlotFrameLayout.DrawPlot(pvsw, SP, P, GroupSequential.NumPlots1, GroupSequential.WmfName1, _panelObjects(pcgs1).V(0), _panelForm)
+            PlotFrameLayout.AppendOutputAndPlot(pvsw, SP, P, GroupSequential.NumPlots1, GroupSequential.WmfName1, _panelObjects(pcgs1).V(0), _panelForm)
         End If
 
         Exit Sub

@@ -37,12 +37,12 @@ Partial Public NotInheritable Class GSOneSurv
             If NumDelLine = 0 Or FirstDelFlag = 0 Then
                FirstDelFlag = 1
                AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1123558) & Scenario.ToString, 0, Output)
-               AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1119230), 0, ListSamples.FormatValue(Looks(Scenario).InfoMaxVal(Scenario), MaxValFormat), 0, Output, 3)
-               AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1123657), 0, ListSamples.FormatValue(Looks(Scenario).InfoVal(Scenario), MaxValFormat), 0, Output, 3)
+               AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1119230), 0, ListSamples.FormatNumberValue(Looks(Scenario).InfoMaxVal(Scenario), MaxValFormat), 0, Output, 3)
+               AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1123657), 0, ListSamples.FormatNumberValue(Looks(Scenario).InfoVal(Scenario), MaxValFormat), 0, Output, 3)
                ' The ratio line is left out when the maximum information is zero, which avoids
                ' dividing by zero.
-               If Looks(Scenario).InfoMaxVal(Scenario) > 0 Then AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1123704), 0, ListSamples.FormatValue(Looks(Scenario).InfoVal(Scenario) / Looks(Scenario).InfoMaxVal(Scenario), PropsActFormat), 0, Output, 3)
-               AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1123773), 0, ListSamples.FormatValue(Looks(Scenario).PPwr, StatFormat), 0, Output, 3)
+               If Looks(Scenario).InfoMaxVal(Scenario) > 0 Then AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1123704), 0, ListSamples.FormatNumberValue(Looks(Scenario).InfoVal(Scenario) / Looks(Scenario).InfoMaxVal(Scenario), PropsActFormat), 0, Output, 3)
+               AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1123773), 0, ListSamples.FormatNumberValue(Looks(Scenario).PPwr, StatFormat), 0, Output, 3)
                HeaderRow1 = New String() {StringTable.ReadString(1123808), StringTable.ReadString(943570), StringTable.ReadString(1123821)}
                HeaderRow2 = New String() {StringTable.ReadString(397575), StringTable.ReadString(294819), StringTable.ReadString(1123844)}
                AutoReportModule.Invoke(HeaderRow1(0), 0, HeaderRow1(1), 0, HeaderRow1(2), 0, Output)
@@ -59,18 +59,18 @@ Partial Public NotInheritable Class GSOneSurv
                      DelIndex = DelIndex + 1
                      _row(DelIndex) = StringTable.ReadString(602227)
                      DelIndex = DelIndex + 1
-                     _row(DelIndex) = ListSamples.FormatValue(Looks(Scenario).Del(DelNum).Delta, StatFormat)
+                     _row(DelIndex) = ListSamples.FormatNumberValue(Looks(Scenario).Del(DelNum).Delta, StatFormat)
                      DelIndex = DelIndex + 1
-                     _row(DelIndex) = ListSamples.FormatValue(Looks(Scenario).CPwr(DelNum), StatFormat)
+                     _row(DelIndex) = ListSamples.FormatNumberValue(Looks(Scenario).CPwr(DelNum), StatFormat)
                   End If
                Case 2
                   If Looks(0).DelDataFlag <> 0 Then
                      DelIndex = DelIndex + 1
                      _row(DelIndex) = StringTable.ReadString(201744)
                      DelIndex = DelIndex + 1
-                     _row(DelIndex) = ListSamples.FormatValue(Looks(Scenario).Del(DelNum).Delta, StatFormat)
+                     _row(DelIndex) = ListSamples.FormatNumberValue(Looks(Scenario).Del(DelNum).Delta, StatFormat)
                      DelIndex = DelIndex + 1
-                     _row(DelIndex) = ListSamples.FormatValue(Looks(Scenario).CPwr(DelNum), StatFormat)
+                     _row(DelIndex) = ListSamples.FormatNumberValue(Looks(Scenario).CPwr(DelNum), StatFormat)
                   End If
                Case Else
                   If Looks(0).DelCustomFlag <> 0 Then
@@ -78,9 +78,9 @@ Partial Public NotInheritable Class GSOneSurv
                      ' Custom labels are numbered from 1, so DelNum 3 is shown as custom 1.
                      _row(DelIndex) = StringTable.ReadString(1123867) & (DelNum - 2).ToString
                      DelIndex = DelIndex + 1
-                     _row(DelIndex) = ListSamples.FormatValue(Looks(Scenario).Del(DelNum).Delta, StatFormat)
+                     _row(DelIndex) = ListSamples.FormatNumberValue(Looks(Scenario).Del(DelNum).Delta, StatFormat)
                      DelIndex = DelIndex + 1
-                     _row(DelIndex) = ListSamples.FormatValue(Looks(Scenario).CPwr(DelNum), StatFormat)
+                     _row(DelIndex) = ListSamples.FormatNumberValue(Looks(Scenario).CPwr(DelNum), StatFormat)
                   End If
                End Select
                If DelIndex > 0 Then

@@ -183,7 +183,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
          ' With LastStage = 0 the plot is skipped. NumRows is set again just before drawing.
          If LastStage > 0 Then
             .NumRows = LastStage
-            Call Reporting.PlotFrameLayout.DrawPlot(2, SpIn, GSPlotArray, _groupSequential.NumPlots1, _groupSequential.WmfName1, _panelObjects(PCT).V(0), _panelForm)
+            Call Reporting.PlotFrameLayout.AppendOutputAndPlot(2, SpIn, GSPlotArray, _groupSequential.NumPlots1, _groupSequential.WmfName1, _panelObjects(PCT).V(0), _panelForm)
          End If
 
       End With
@@ -355,7 +355,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
          ' With LastStage = 0 nothing is drawn.
          If LastStage > 0 Then
             .NumRows = LastStage
-				Call Reporting.PlotFrameLayout.DrawPlot(0, SpIn, GSPlotArray, _groupSequential.NumPlots1, _groupSequential.WmfName1, _panelObjects(PCT).V(0), _panelForm)
+				Call Reporting.PlotFrameLayout.AppendOutputAndPlot(0, SpIn, GSPlotArray, _groupSequential.NumPlots1, _groupSequential.WmfName1, _panelObjects(PCT).V(0), _panelForm)
          End If
 
       End With

@@ -677,7 +677,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                             End With
                             ' Designs 5, 6, 8 and 9 write twelve cells, indexes 0 to 11, through
                             ' WriteCells.
-                            AutoReportModule.WriteCells(RowValues(0), 0, RowValues(1), 0, RowValues(2), 0, RowValues(3), 0, RowValues(4), 0, RowValues(5), 0, RowValues(6), 0, RowValues(7), 0, RowValues(8), 0, RowValues(9), 0, RowValues(10), 0, RowValues(11), 0, Report, "", 0)
+                            AutoReportModule.AppendValues(RowValues(0), 0, RowValues(1), 0, RowValues(2), 0, RowValues(3), 0, RowValues(4), 0, RowValues(5), 0, RowValues(6), 0, RowValues(7), 0, RowValues(8), 0, RowValues(9), 0, RowValues(10), 0, RowValues(11), 0, Report, "", 0)
                         ' Same bounds, counting and Binding handling as design 4.
                         Case 7
                             With _looks(d)
@@ -931,7 +931,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                     RowValues(11) = FormatCell(k, d, HiFE(k), _propsFormat)
                                 End If
                             End With
-                            AutoReportModule.WriteCells(RowValues(0), 0, RowValues(1), 0, RowValues(2), 0, RowValues(3), 0, RowValues(4), 0, RowValues(5), 0, RowValues(6), 0, RowValues(7), 0, RowValues(8), 0, RowValues(9), 0, RowValues(10), 0, RowValues(11), 0, Report, "", 0)
+                            AutoReportModule.AppendValues(RowValues(0), 0, RowValues(1), 0, RowValues(2), 0, RowValues(3), 0, RowValues(4), 0, RowValues(5), 0, RowValues(6), 0, RowValues(7), 0, RowValues(8), 0, RowValues(9), 0, RowValues(10), 0, RowValues(11), 0, Report, "", 0)
                     End Select
                 Next k
                 If d < StageCount Then
