@@ -102,7 +102,7 @@ Namespace ZENDEZO
                     End If
                 Next delIndex
                 AutoReportModule.AddFooterText(StringTable.ReadString(1127263), 0, Report, 0)
-                AutoReportModule.ApplyKeepTogetherLayout(Report, MatrixPrintHelpers.Defaults.Standard, True, "", "", AutoReportModule.BlockKind.Default2, Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
+                AutoReportModule.ApplyKeepTogetherLayout(Report, MatrixPrintHelpers.Defaults.Center, True, "", "", AutoReportModule.BlockKind.Default2, Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
             End If
 
         End Sub
