@@ -159,9 +159,9 @@ Namespace Reporting
             MenuItemHelper.SetStatusStripImage(d.Procs_Favorites, ImageResources.Procs_Favorites, 0.6)
             MenuItemHelper.SetStatusStripImage(d.Procs_Recent, ImageResources.Procs_Recent, 0.6)
 
-            OutlineUpdater.ApplyRefMode(OutlineUpdater.RefMode.Default, d, True)
-            OutlineUpdater.ApplyRefMode(OutlineUpdater.RefMode.Primary, d, True)
-            OutlineUpdater.ApplyRefMode(OutlineUpdater.RefMode.Secondary, d, True)
+            OutlineUpdater.SetFrameMode(OutlineUpdater.RefMode.Default, d, True)
+            OutlineUpdater.SetFrameMode(OutlineUpdater.RefMode.Primary, d, True)
+            OutlineUpdater.SetFrameMode(OutlineUpdater.RefMode.Secondary, d, True)
             OutlineUpdater.ApplyFrameState(d)
         End Sub
 

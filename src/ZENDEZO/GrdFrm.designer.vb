@@ -3,6 +3,9 @@ Partial Class GrdFrm
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents viContextFilterActiveItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Procs_First As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Procs_Favorites As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Procs_Recent As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents viContextHideFilteredRowsItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents separatorTopPanel As RenlevoControls.PanelNC
     Friend WithEvents menuBarPanel As RenlevoControls.PanelNC
@@ -415,6 +418,12 @@ Partial Class GrdFrm
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.Procs_First = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Procs_First.Name = "Procs_First"
+        Me.Procs_Favorites = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Procs_Favorites.Name = "Procs_Favorites"
+        Me.Procs_Recent = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Procs_Recent.Name = "Procs_Recent"
         Me._components = New System.ComponentModel.Container()
         Me.dataVariableInfoGroupOrderItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Data_VariableInfo_Transformation = New System.Windows.Forms.ToolStripMenuItem()

@@ -6,6 +6,9 @@ Partial Public NotInheritable Class OutputFrm
     Private _components As System.ComponentModel.IContainer
     Friend WithEvents menuStrip1 As System.Windows.Forms.MenuStrip
     Friend WithEvents Menu_File As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Procs_First As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Procs_Favorites As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Procs_Recent As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Menu_File_Save As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Menu_File_SaveAs As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Menu_File_Export As System.Windows.Forms.ToolStripMenuItem
@@ -350,6 +353,12 @@ Partial Public NotInheritable Class OutputFrm
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.Procs_First = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Procs_First.Name = "Procs_First"
+        Me.Procs_Favorites = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Procs_Favorites.Name = "Procs_Favorites"
+        Me.Procs_Recent = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Procs_Recent.Name = "Procs_Recent"
         Me._components = New System.ComponentModel.Container()
         Me.MainMenu = New System.Windows.Forms.MenuStrip()
         Me.RecentFilesMenu = New System.Windows.Forms.ToolStripMenuItem()

@@ -4,6 +4,9 @@ Partial Public NotInheritable Class PanelFrm
 
     Friend WithEvents separator6 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents menuUpdateNotes As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Procs_First As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Procs_Favorites As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Procs_Recent As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Menu_Tools As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Menu_Tools_Calculators As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents P_072_ProbCalc As System.Windows.Forms.ToolStripMenuItem
@@ -280,6 +283,12 @@ Partial Public NotInheritable Class PanelFrm
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.Procs_First = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Procs_First.Name = "Procs_First"
+        Me.Procs_Favorites = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Procs_Favorites.Name = "Procs_Favorites"
+        Me.Procs_Recent = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Procs_Recent.Name = "Procs_Recent"
         Me._components = New System.ComponentModel.Container()
         Me.separator17 = New System.Windows.Forms.ToolStripSeparator()
         Me.menuHelpVideosGettingStarted = New System.Windows.Forms.ToolStripMenuItem()

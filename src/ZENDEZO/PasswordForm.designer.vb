@@ -6,6 +6,9 @@ Partial Class PasswordForm
 
     Friend WithEvents MainMenu As MenuStrip
     Friend WithEvents WindowMenuItem As ToolStripMenuItem
+    Public WithEvents Procs_First As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Procs_Favorites As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Procs_Recent As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents FavoritesMenuItem As ToolStripMenuItem
     Friend WithEvents WindowSeparator As ToolStripSeparator
     Friend WithEvents RecentSeparator As ToolStripSeparator
@@ -112,6 +115,12 @@ Partial Class PasswordForm
     'NOTE: The following procedure is required by the Windows Form Designer
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.Procs_First = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Procs_First.Name = "Procs_First"
+        Me.Procs_Favorites = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Procs_Favorites.Name = "Procs_Favorites"
+        Me.Procs_Recent = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Procs_Recent.Name = "Procs_Recent"
         Me.PanelContextMenu = New System.Windows.Forms.ContextMenuStrip()
         Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()

@@ -166,9 +166,9 @@ Partial Public NotInheritable Class ValueLabelFrm
             ' With no list selected, the grid is emptied rather than left showing the previous
             ' source's pairs.
             ProcDataHelpers.ClearSheetRange(view, 0, 0, DataSheet().RowCount, DataSheet().ColumnCount, True)
-            OffsetQue(view)
+            FormatCodingSheet(view)
           End If
-          GetFGListLabels()
+          MasterEnableDisable()
         Case ThirdRadioButton.Name
           SetScreenInputState(2)
           _labelSource = AppEnums.ValueLabelSource.Unsorted
@@ -288,7 +288,7 @@ Partial Public NotInheritable Class ValueLabelFrm
               If R = 0 Then
                 Dim view As SheetView = DataSheet()
                 ProcDataHelpers.ClearSheetRange(view, 0, 0, DataSheet().NonEmptyRowCount, 2, True)
-                OffsetQue(view)
+                FormatCodingSheet(view)
               End If
               ' Pairs are written from row 1 on, e.g. the third usable line lands in row 3. Rows
               ' grow 500 at a time when the sheet runs out.

@@ -102,7 +102,7 @@ Partial Public NotInheritable Class ValueLabelFrm
             End If
             ItemList.Items.RemoveAt(ItemNum - _indexOffset)
             ItemList.SelectedIndex = NewItemNum - _indexOffset
-            DisplayCodeValues()
+            MasterEnableDisable()
             FrmGrd._exportOptions.WorksheetModified = True
         End If
 
@@ -190,7 +190,7 @@ Partial Public NotInheritable Class ValueLabelFrm
                 ' taken from NewValueLabel.
                 Dim Index As Integer = ItemList.Items.Add(FrmGrd._exportOptions.ValueLabel(FrmGrd._exportOptions.LabelCount).Name)
                 ItemList.SelectedItem = FrmGrd._exportOptions.ValueLabel(FrmGrd._exportOptions.LabelCount).Name
-                DisplayCodeValues()
+                MasterEnableDisable()
                 FrmGrd._exportOptions.WorksheetModified = True
                 ' After a successful add the dialog closes. A duplicate name shows an error and
                 ' triggers ResetButton instead.
@@ -208,7 +208,7 @@ Partial Public NotInheritable Class ValueLabelFrm
         Dim ItemList As ListBox = ItemList
         LoadValueLabels(ItemList)
         ItemList = CType(ItemList, RenlevoControls.ListBoxNC)
-        DisplayCodeValues()
+        MasterEnableDisable()
     End Sub
 
     Private Sub CloseBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -219,7 +219,7 @@ Partial Public NotInheritable Class ValueLabelFrm
         ' Labels start at index 1 in the label array. This test lets only list positions that map
         ' to index 1 or above show a label. No selection (-1) clears the coding sheet instead.
         If ItemList.SelectedIndex >= 1 - _indexOffset Then
-            DisplayString(AppHost.ActiveDataFactory.GetActiveForm()._exportOptions.ValueLabel(ItemList.SelectedIndex + _indexOffset))
+            SetValueLabelTable(AppHost.ActiveDataFactory.GetActiveForm()._exportOptions.ValueLabel(ItemList.SelectedIndex + _indexOffset))
             TitleLabel.Text = StringTable.ReadString(434299) & ListSamples.Quote(CStr(ItemList.SelectedItem), False) & StringTable.ReadString(244243)
         Else
             Dim CodingSheet As FarPoint.Win.Spread.SheetView = DataSheet()
@@ -227,7 +227,7 @@ Partial Public NotInheritable Class ValueLabelFrm
             FormatCodingSheet(CodingSheet)
             TitleLabel.Text = StringTable.ReadString(483266)
         End If
-        DisplayCodeValues()
+        MasterEnableDisable()
 
     End Sub
 
@@ -243,7 +243,7 @@ Partial Public NotInheritable Class ValueLabelFrm
             If UCase(WorkString) <> UCase(_filePath) Then
                 _filePath = WorkString
                 EntryBox.Text = WorkString
-                ReadValueLabels(WorkString)
+                LookupSelectedVar(WorkString)
 
             End If
 
@@ -289,7 +289,7 @@ Partial Public NotInheritable Class ValueLabelFrm
         ' path change.
         If UCase(WorkString) <> UCase(_filePath) Then
             _filePath = WorkString
-            ReadValueLabels(WorkString)
+            LookupSelectedVar(WorkString)
 
         End If
 
@@ -303,7 +303,7 @@ Partial Public NotInheritable Class ValueLabelFrm
     Private Sub ValueLabelFrm_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' Labels are reread from the file on every activation while this option is checked.
         If ThirdRadioButton.Checked = True Then
-            ReadValueLabels(_filePath)
+            LookupSelectedVar(_filePath)
         End If
     End Sub
 

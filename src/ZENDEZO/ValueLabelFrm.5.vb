@@ -22,7 +22,7 @@ Partial Public NotInheritable Class ValueLabelFrm
 		' The old contents are cleared first so that rows from a longer earlier list do not remain
 		' below the new one.
 		ProcDataHelpers.ClearSheetRange(sheet, 0, 0, DataSheet().RowCount, DataSheet().ColumnCount, True)
-		SpreadNumRows(sheet)
+		FormatCodingSheet(sheet)
 
 		' The arrays are 1-based, so entry i goes to sheet row i, with the value in column 1 and
 		' the label in column 2.
