@@ -339,7 +339,7 @@ Partial Class BAPlotFrm
 
     Private Sub WireButtonClick(ByRef button As System.Windows.Forms.Button)
 
-        If Not _initialized Then AddHandler button.Click, AddressOf OnButtonClick
+        If Not _initialized Then AddHandler button.Click, AddressOf ListButtonClick
 
     End Sub
 

@@ -106,7 +106,7 @@ Partial Public NotInheritable Class BoxPlotFrm
     ''' </summary>
     Private Sub WireButtonClick(ByRef Xbutton As System.Windows.Forms.Button)
         If Not _isReady Then
-            AddHandler Xbutton.Click, AddressOf Me.ActionButton_Click
+            AddHandler Xbutton.Click, AddressOf Me.OnOptionButtonClick
         End If
     End Sub
     ''' <summary>

@@ -245,7 +245,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
         e.Value = CDec(Val)
     End Sub
     Private Sub BindButtonClick(ByRef e As Button)
-        If Not _eventsEnabled Then AddHandler e.Click, AddressOf Preferences_Click
+        If Not _eventsEnabled Then AddHandler e.Click, AddressOf OnStyleButtonClick
     End Sub
     Private Sub BindSplitButtonFill(ByRef e As RenlevoControls.SplitButton, ByRef B As LegendStructures.FillStructure)
         If Not _eventsEnabled Then

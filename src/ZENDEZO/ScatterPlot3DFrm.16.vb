@@ -314,7 +314,7 @@ Partial Public Class ScatterPlot3DFrm
 	End Sub
 	Private Sub BindButtonClick(ByRef d As Button)
 		If Not _isInitialized Then
-			AddHandler d.Click, AddressOf OnOptionButtonClick
+			AddHandler d.Click, AddressOf OnSharedButtonClick
 		End If
 	End Sub
 	Private Sub BindFillSplitButton(ByRef d As SplitButton, ByRef e As LegendStructures.FillStructure)

@@ -368,7 +368,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 	Private Sub BindButtonClick(ByRef cmd As System.Windows.Forms.Button)
 
 		If _isLoaded = False Then
-			AddHandler cmd.Click, AddressOf cmdClick
+			AddHandler cmd.Click, AddressOf OptionButton_Click
 		End If
 
 	End Sub

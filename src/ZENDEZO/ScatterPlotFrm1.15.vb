@@ -278,7 +278,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 
     Private Sub BindButton(ByRef ctl As Button)
 
-        If _isInitialized = False Then AddHandler ctl.Click, AddressOf ButtonAfterFunc
+        If _isInitialized = False Then AddHandler ctl.Click, AddressOf HandleOptionButtonClick
 
     End Sub
 

@@ -102,7 +102,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
 
 		Dim LItem As Integer = 0
 		PlotRenderer3.DrawLinePreview(LItem, Me.LineButton, MyLine(Item).Line)
-		SplitDisplayUD(_violinPlot.NumLines - 1)
+		BuildRefVLabCombo(_violinPlot.NumLines - 1)
 		DisableLegendBox()
 		RunPlotWorker()
 

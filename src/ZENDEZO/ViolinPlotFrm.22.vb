@@ -81,7 +81,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
 
     Private Sub WireButtonClick(ByRef Btn As Button)
         ' Only attaches the click handler on first load; calls after that do nothing.
-        If _isReady = False Then AddHandler Btn.Click, AddressOf HandleButtonClick
+        If _isReady = False Then AddHandler Btn.Click, AddressOf OnSectionButtonClick
     End Sub
 
     Private Sub SetSplitButtonValue(ByRef SplitBtn As SplitButton, ByRef ColorValue As Integer)
