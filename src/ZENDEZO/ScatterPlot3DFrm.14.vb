@@ -11,44 +11,44 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 	''' </summary>
 	Friend Sub ApplyLayout3D()
 		Dim spinBox As RenlevoControls.SpinBoxNC = GetSpinBox4()
-		BindSpinBoxValue(spinBox, Plot.Layout3D.Elevation)
+		BindSpinBoxValue(spinBox, Plot.Layout3D.Minimum)
 		SpinBox4 = spinBox
 
 		spinBox = GetSpinBox12()
-		BindSpinBoxValue(spinBox, Plot.Layout3D.Rotation)
+		BindSpinBoxValue(spinBox, Plot.Layout3D.Maximum)
 		SpinBox12 = spinBox
 
 		spinBox = GetSpinBox22()
-		BindSpinBoxValue(spinBox, Plot.Layout3D.Perspective)
+		BindSpinBoxValue(spinBox, Plot.Layout3D.Mean)
 		SpinBox22 = spinBox
 
 		spinBox = GetSpinBox3()
-		BindSpinBoxValue(spinBox, Plot.Layout3D.Depth)
+		BindSpinBoxValue(spinBox, Plot.Layout3D.Height)
 		SpinBox3 = spinBox
 
 		spinBox = GetSpinBox52()
-		BindSpinBoxValue(spinBox, Plot.Layout3D.Width)
+		BindSpinBoxValue(spinBox, Plot.Layout3D.Median)
 		SpinBox52 = spinBox
 
 		Dim checkBox As System.Windows.Forms.CheckBox = CheckBox1
 		' The enum goes through an Integer copy, so a change BindCheckBox makes to it reaches the
 		' settings only through the assignment below.
-		Dim yesNoValue As Integer = CInt(Plot.Layout3D.Orthogonal)
+		Dim yesNoValue As Integer = CInt(Plot.Layout3D.Decision)
 		BindCheckBox(checkBox, yesNoValue)
-		Plot.Layout3D.Orthogonal = CType(yesNoValue, Enums._YesNo)
+		Plot.Layout3D.Decision = CType(yesNoValue, Enums._YesNo)
 		' This cast throws unless the check box is a CheckBoxNC.
 		CheckBox1 = CType(checkBox, RenlevoControls.CheckBoxNC)
 
 		spinBox = GetSpinBox8()
-		BindSpinBoxValue(spinBox, Plot.Layout3D.Height)
+		BindSpinBoxValue(spinBox, Plot.Layout3D.Scale)
 		SpinBox8 = spinBox
 
 		spinBox = GetSpinBox6()
-		BindSpinBoxValue(spinBox, Plot.Layout3D.LightElevation)
+		BindSpinBoxValue(spinBox, Plot.Layout3D.Gap)
 		SpinBox6 = spinBox
 
 		spinBox = GetSpinBox7()
-		BindSpinBoxValue(spinBox, Plot.Layout3D.LightRotation)
+		BindSpinBoxValue(spinBox, Plot.Layout3D.Depth)
 		SpinBox7 = spinBox
 
 		LoadLayoutRadios()

@@ -192,21 +192,21 @@ Namespace ZENDEZO
                     Plot.FillStrip(2).FillFormat.Transparency = CInt(SpinBoxNC96.Value)
                 Case GetSpinBox4().Name
                     ' Layout3D values use CDbl and keep fractional parts.
-                    Plot.Layout3D.Width = CDbl(GetSpinBox4().Value)
+                    Plot.Layout3D.Minimum = CDbl(GetSpinBox4().Value)
                 Case GetSpinBox12().Name
-                    Plot.Layout3D.Height = CDbl(GetSpinBox12().Value)
+                    Plot.Layout3D.Maximum = CDbl(GetSpinBox12().Value)
                 Case GetSpinBox22().Name
-                    Plot.Layout3D.Tilt = CDbl(GetSpinBox22().Value)
+                    Plot.Layout3D.Mean = CDbl(GetSpinBox22().Value)
                 Case GetSpinBox3().Name
-                    Plot.Layout3D.Pitch = CDbl(GetSpinBox3().Value)
+                    Plot.Layout3D.Height = CDbl(GetSpinBox3().Value)
                 Case GetSpinBox52().Name
-                    Plot.Layout3D.Yaw = CDbl(GetSpinBox52().Value)
+                    Plot.Layout3D.Median = CDbl(GetSpinBox52().Value)
                 Case GetSpinBox8().Name
-                    Plot.Layout3D.DataPlotSize = CDbl(GetSpinBox8().Value)
+                    Plot.Layout3D.Scale = CDbl(GetSpinBox8().Value)
                 Case GetSpinBox6().Name
-                    Plot.Layout3D.EyePosition = CDbl(GetSpinBox6().Value)
+                    Plot.Layout3D.Gap = CDbl(GetSpinBox6().Value)
                 Case GetSpinBox7().Name
-                    Plot.Layout3D.LeftAngle = CDbl(GetSpinBox7().Value)
+                    Plot.Layout3D.Depth = CDbl(GetSpinBox7().Value)
             End Select
 
             ' The chart is redrawn after every stored change, one change at a time.
