@@ -114,10 +114,10 @@ Partial Public NotInheritable Class ViolinPlotFrm
                     ' ApplyOrientation is called after PD.Orientation is set, so it acts on the
                     ' new value.
                     _violinPlot.PD.Orientation = 1
-                    _violinPlot.ApplyOrientation()
+                    _violinPlot.SetLabelLayout()
                 Case RadioButtonSlot4.Name
                     _violinPlot.PD.Orientation = 0
-                    _violinPlot.ApplyOrientation()
+                    _violinPlot.SetLabelLayout()
                 Case RadioButtonNC2.Name
                     ' Each fence type shows its own panel and hides the other, so only one of
                     ' PanelNC6 and PanelNC7 is visible.
