@@ -111,7 +111,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                     _violinPlot.Density.IntWidthMethod = 1
                     GetSpinBox24().Enabled = True
                 Case RadioButtonSlot3.Name
-                    ' ApplyOrientation is called after PD.Orientation is set, so it acts on the
+                    ' SetLabelLayout is called after PD.Orientation is set, so it acts on the
                     ' new value.
                     _violinPlot.PD.Orientation = 1
                     _violinPlot.SetLabelLayout()

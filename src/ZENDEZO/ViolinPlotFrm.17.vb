@@ -1099,7 +1099,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
         PopulateLegendList()
         FillSegmentList()
         RefreshLegendSymbols()
-        RefreshLegendLabels()
+        RebuildLegend()
 
         UpdateSegmentLabels()
 
