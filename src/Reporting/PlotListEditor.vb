@@ -5,7 +5,7 @@ Namespace Reporting
     ''' dialog does them. Each dialog refills its own lists afterwards. The arrays are 1-based; the
     ''' Delete functions return False, and change nothing, when the last entry would go.
     ''' </summary>
-    Public Module PlotListEditor
+    Module PlotListEditor
 
         ''' <summary>
         ''' Appends a line spanning the reference range of xAxis and yAxis, styled like the line
