@@ -148,7 +148,7 @@ Namespace ZENDEZO
 
 			' This runs before any Labs title text is copied into the combos below, so the combos
 			' show the titles as they stand after this call.
-			_boxPlot.ApplyAxisLayout()
+			_boxPlot.SetLabelsOnScreen()
 
 			Dim symbolDisplayIndex As Integer
 			Dim legendTitleItems, G, G1, PlotSubGroupLab, scaleItems, logBaseItems, X1, Y1, binUnitItems, logFormatItems, binUnitTypeItems As String

@@ -55,7 +55,7 @@ Partial Public NotInheritable Class BoxPlotFrm
                 ' text from entry 47331, the current plot is written back into InputData.InString.
                 _boxPlot.Configure(CurrentFormType, CurrentDataInputType)
                 If InputData.InString = StringTable.ReadString(47331) Then
-                    InputData.InString = _boxPlot.Serialize()
+                    InputData.InString = _boxPlot.ToPlotString()
                 Else
                     'Use the plot stored in the specification file.
                     _boxPlot.LoadPlotFromString(CurrentFormType, CurrentDataInputType, InputData.InString)
@@ -73,7 +73,7 @@ Partial Public NotInheritable Class BoxPlotFrm
 
                 _boxPlot.Configure(CurrentFormType, InputData.SPL.ProcDataInputType)
                 If InputData.InString = StringTable.ReadString(47331) Then
-                    InputData.InString = _boxPlot.Serialize()
+                    InputData.InString = _boxPlot.ToPlotString()
                 Else
                     'Use the plot stored in the specification file.
                     _boxPlot.LoadPlotFromString(CurrentFormType, CurrentDataInputType, InputData.InString)

@@ -111,13 +111,13 @@ Partial Public NotInheritable Class ViolinPlotFrm
                     _violinPlot.Density.IntWidthMethod = 1
                     GetSpinBox24().Enabled = True
                 Case RadioButtonSlot3.Name
-                    ' SetLabelLayout is called after PD.Orientation is set, so it acts on the
+                    ' ApplyOrientation is called after PD.Orientation is set, so it acts on the
                     ' new value.
                     _violinPlot.PD.Orientation = 1
-                    _violinPlot.SetLabelLayout()
+                    _violinPlot.ApplyOrientation()
                 Case RadioButtonSlot4.Name
                     _violinPlot.PD.Orientation = 0
-                    _violinPlot.SetLabelLayout()
+                    _violinPlot.ApplyOrientation()
                 Case RadioButtonNC2.Name
                     ' Each fence type shows its own panel and hides the other, so only one of
                     ' PanelNC6 and PanelNC7 is visible.

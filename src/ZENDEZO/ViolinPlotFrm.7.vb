@@ -52,7 +52,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 ' A special marker string means no saved options exist, so the default graphic
                 ' string is used. Any other text is parsed as the saved option list.
                 If PlotInput.InString = StringTable.ReadString(47331) Then
-                    PlotInput.InString = _violinPlot.Serialize()
+                    PlotInput.InString = _violinPlot.GetDefaultGraphicString()
                 Else
                     _violinPlot.SetGraphicOptionList(FormType, DataInputType, PlotInput.InString)
                 End If
@@ -68,7 +68,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 PlotInput.SPL.MetaFileName = CurveFitting.GenerateUniqueName(StringTable.ReadString(47352))
                 _violinPlot.Initialize(FormType, PlotInput.SPL.ProcDataInputType)
                 If PlotInput.InString = StringTable.ReadString(47331) Then
-                    PlotInput.InString = _violinPlot.Serialize()
+                    PlotInput.InString = _violinPlot.GetDefaultGraphicString()
                 Else
                     _violinPlot.SetGraphicOptionList(FormType, DataInputType, PlotInput.InString)
                 End If
