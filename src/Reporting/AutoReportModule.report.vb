@@ -2,6 +2,19 @@ Namespace Reporting
 Partial Module AutoReportModule
 
     ''' <summary>
+    ''' Rulers 0 to highest, each with seven evenly spaced left tab stops from 0.5 to 6.5 inches:
+    ''' the plainest form of the rulers of the reports whose own tab layouts are not in the first
+    ''' commit.
+    ''' </summary>
+    Friend Function PlainRulers(ByVal highest As Integer) As Reporting2.RulerType()
+        Dim rulers(highest) As Reporting2.RulerType
+        For index As Integer = 0 To highest
+            SetTabs(rulers(index), 7, 0.5, 1.5, 2.5, 3.5, 4.5, 5.5, 6.5, 0, 0, 0, 0, 0, 0, 0)
+        Next index
+        Return rulers
+    End Function
+
+    ''' <summary>
     ''' Writes one value, at the given precision, as a row of its own in the report table: a group
     ''' label, a table heading or a line of text above the rows that follow. With blankRowBefore an
     ''' empty row goes in first; bold and a column span above 1 are given to the cell as the

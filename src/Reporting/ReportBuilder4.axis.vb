@@ -3,14 +3,10 @@ Partial Class ReportBuilder4
 
     ''' <summary>
     ''' The report's rulers, 0 to 20 (the highest this report uses, or the header writer's when it
-    ''' only hands them on), each with seven evenly spaced left tab stops from 0.5 to 6.5 inches.
-    ''' The report's own tab layouts are not in the first commit; this is their plainest form.
+    ''' only hands them on), in AutoReportModule.PlainRulers' plain form.
     ''' </summary>
     Private Sub InitRulers()
-        ReDim _rulers(20)
-        For index As Integer = 0 To 20
-            AutoReportModule.SetTabs(_rulers(index), 7, 0.5, 1.5, 2.5, 3.5, 4.5, 5.5, 6.5, 0, 0, 0, 0, 0, 0, 0)
-        Next index
+        _rulers = AutoReportModule.PlainRulers(20)
     End Sub
 
 End Class
