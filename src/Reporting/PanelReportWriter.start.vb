@@ -7,7 +7,7 @@ Partial Friend NotInheritable Class PanelReportWriter
     ''' (RenderPanelPage), in the order RegressionReportWriter.RunModel runs the same steps.
     ''' </summary>
     Friend Sub RunRegression(ByRef procNumber As Integer, ByRef panelObjs As Reporting2.PanelObjType(), ByRef panelForm As ZENDEZO.PanelFrm)
-        Dim doubleFlag, variableNames, reportMonth, reportYear As Integer
+        Dim doubleFlag, reportMonth, reportYear As Integer
         Dim termNumber, mappedIndex, termIndex, responseIndex, sectionCount As Integer
 
         _panelObjects = panelObjs
@@ -134,7 +134,7 @@ Partial Friend NotInheritable Class PanelReportWriter
             .SkipChars = CInt(SpecialFunctions.ToDouble2(_panelObjects(248).V(0)))
 
             'Get commands
-            ListSamples.LoadDefaultSizes(variableNames, 0)
+            ListSamples.LoadDefaultSizes(.VariableNames, 0)
             ProcDataHelpers.InitializeFactors(_panelObjects(204).V(0), 0, 0, .NumYVars, .YVars)
             ' The run needs at least one response variable.
             If .NumYVars < 1 Then
@@ -207,7 +207,7 @@ Partial Friend NotInheritable Class PanelReportWriter
             ReDim .Vt(.NumVars)
             .MaxColUsed = 0
             For termNumber = 1 To .NumVars
-                .Mdl.VLab(termNumber) = ProcDataHelpers.GetVarDisplayName(.Mdl.Vars(termNumber), variableNames, 0)
+                .Mdl.VLab(termNumber) = ProcDataHelpers.GetVarDisplayName(.Mdl.Vars(termNumber), .VariableNames, 0)
                 .Vt(termNumber) = .Mdl.Vars(termNumber).Var.Clone()
                 If (termNumber > .NumNXVars And termNumber <= .Mdl.NumXVars + .NumCXVars) Then
                     .Vt(termNumber).InternalType = ZENDEZO.Enums._InternalType.TextOrNumeric
@@ -262,7 +262,7 @@ Partial Friend NotInheritable Class PanelReportWriter
                     .S.ErrStr = ""
                     GoTo L2
                 End If
-                .Mdl.VLab(.YPos) = ProcDataHelpers.GetVarDisplayName(.YVars(.YNum), variableNames, 0)
+                .Mdl.VLab(.YPos) = ProcDataHelpers.GetVarDisplayName(.YVars(.YNum), .VariableNames, 0)
                 .Mdl.Vars(.YPos) = .YVars(.YNum).Clone()
                 .Vt(.YPos) = .YVars(.YNum).Var.Clone()
 
@@ -348,12 +348,12 @@ Partial Friend NotInheritable Class PanelReportWriter
                         Dim YLab As String = StringTable.ReadString(922535) & .Mdl.VLab(.YPos)
                         Dim Ylab2 As String = StringTable.ReadString(566612) & .Mdl.VLab(.YPos)
 
-                        PlotRenderer2.ShowHistogram(StringTable.ReadString(5924), _panelObjects(84).V(0), CInt(_panelObjects(85).V(0)), _panelObjects(84).PlotSubType, Spacing, Names, .NumNoMissResid, .ArrayData.Resid, YLab, Ylab2, _panelForm, 0)
+                        PlotRenderer2.ShowHistogram(StringTable.ReadString(5924), _panelObjects(84).V(0), CInt(_panelObjects(85).V(0)), _panelObjects(84).PlotSubType, .NumHistos, .WmfHisto, .NumNoMissResid, .ArrayData.Resid, YLab, Ylab2, _panelForm, 0)
                         ChartHelpers.PollForCancel()
                     End If
                     If _panelObjects(231).V(0) <> 0 Then
                         Dim XLAb As String = StringTable.ReadString(566612) & .Mdl.VLab(.YPos)
-                        PlotRenderer2.ShowProbPlot(_panelObjects(88), _panelObjects(89), variableNames, Spacing, Names, .NumNoMissResid, .ArrayData.Resid, XLAb, _panelForm, 1, 0, 0)
+                        PlotRenderer2.ShowProbPlot(_panelObjects(88), _panelObjects(89), .VariableNames, .NumProbPlots, .WmfProbPlot, .NumNoMissResid, .ArrayData.Resid, XLAb, _panelForm, 1, 0, 0)
                     End If
 
                     StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, StringTable.ReadString(1110890))
@@ -361,36 +361,36 @@ Partial Friend NotInheritable Class PanelReportWriter
                         ' One plot is drawn per model term. .Indices maps the loop position to the
                         ' term index.
                         For termIndex = 1 To .NAX
-                            BuildPlotData(.Indices(termIndex), 8, 273, 274, 210, Spacing, Names)
+                            BuildPlotData(.Indices(termIndex), 8, 273, 274, 210, .NumYvsXPlots, .WmfYvsXPlot)
                         Next
                     End If
                     If _panelObjects(239).V(0) <> 0 Then
-                        BuildPlotData(0, 1, 284, 285, 210, Spacing, Names)
+                        BuildPlotData(0, 1, 284, 285, 210, .NumSerCorrPlots, .WmfSerCorrPlot)
                     End If
                     If _panelObjects(235).V(0) <> 0 Then
-                        BuildPlotData(0, 2, 341, 342, 210, Spacing, Names)
+                        BuildPlotData(0, 2, 341, 342, 210, .NumResidRowPlots, .WmfResidRowPlot)
                     End If
                     If _panelObjects(236).V(0) <> 0 Then
-                        BuildPlotData(0, 3, 295, 296, 210, Spacing, Names)
+                        BuildPlotData(0, 3, 295, 296, 210, .NumRStudHatPlots, .WmfRStudHatPlot)
                     End If
                     If _panelObjects(233).V(0) <> 0 Then
-                        BuildPlotData(0, 4, 303, 304, 210, Spacing, Names)
+                        BuildPlotData(0, 4, 303, 304, 210, .NumResidYhatPlots, .WmfResidYhatPlot)
                     End If
                     If _panelObjects(234).V(0) <> 0 Then
                         For termIndex = 1 To .NAX
-                            BuildPlotData(.Indices(termIndex), 5, 108, 109, 210, Spacing, Names)
+                            BuildPlotData(.Indices(termIndex), 5, 108, 109, 210, .NumResidXPlots, .WmfResidXPlot)
                         Next
                     End If
 
                     If _panelObjects(237).V(0) <> 0 Then
                         For termIndex = 1 To .NAX
-                            BuildPlotData(.Indices(termIndex), 6, 357, 358, 210, Spacing, Names)
+                            BuildPlotData(.Indices(termIndex), 6, 357, 358, 210, .NumRStudXPlots, .WmfRStudXPlot)
                         Next
                     End If
 
                     If _panelObjects(238).V(0) <> 0 Then
                         For termIndex = 1 To .NAX
-                            BuildPlotData(.Indices(termIndex), 7, 24, 25, 210, Spacing, Names)
+                            BuildPlotData(.Indices(termIndex), 7, 24, 25, 210, .NumPartResidXPlots, .WmfPartResidXPlot)
                         Next
                     End If
 
