@@ -58,13 +58,36 @@ Partial Friend NotInheritable Class RegressionReport
             Else
                 doubleFlag = 2
             End If
-            .FmtCorr = ListSamples.BuildDigitPattern(_panelObjects(250).V(0), doubleFlag)
-            .FmtMean = ListSamples.BuildDigitPattern(_panelObjects(249).V(0), doubleFlag)
-            .FmtBeta = ListSamples.BuildDigitPattern(_panelObjects(251).V(0), doubleFlag)
-            .FmtT = ListSamples.BuildDigitPattern(_panelObjects(252).V(0), doubleFlag)
-            .FmtPr = ListSamples.BuildDigitPattern(_panelObjects(253).V(0), doubleFlag)
-            .FmtMS = ListSamples.BuildDigitPattern(_panelObjects(254).V(0), doubleFlag)
-            .FmtY = ListSamples.BuildDigitPattern(_panelObjects(259).V(0), doubleFlag)
+            ' The report steps of this class read the number formats as .Fmt(n) and .FmtV(n); they
+            ' are filled from the panel as RegressionReport8.LoadSettings fills them.
+            .Dbl = doubleFlag
+            .NumFmt = 23
+            ReDim .FmtV(.NumFmt)
+            .FmtV(0) = -1
+            .FmtV(1) = _panelObjects(251).V(0)
+            .FmtV(2) = _panelObjects(250).V(0)
+            .FmtV(5) = _panelObjects(249).V(0)
+            .FmtV(6) = _panelObjects(254).V(0)
+            .FmtV(7) = _panelObjects(57).V(0)
+            .FmtV(8) = _panelObjects(253).V(0)
+            .FmtV(9) = _panelObjects(56).V(0)
+            .FmtV(10) = _panelObjects(60).V(0)
+            .FmtV(12) = _panelObjects(252).V(0)
+            .FmtV(13) = _panelObjects(59).V(0)
+            .FmtV(14) = _panelObjects(259).V(0)
+            .FmtV(15) = _panelObjects(64).V(0)
+            .FmtV(16) = _panelObjects(61).V(0)
+            .FmtV(17) = _panelObjects(62).V(0)
+            .FmtV(18) = _panelObjects(63).V(0)
+            .FmtV(19) = _panelObjects(58).V(0)
+            .FmtV(20) = _panelObjects(54).V(0)
+            .FmtV(21) = _panelObjects(65).V(0)
+            .FmtV(22) = _panelObjects(55).V(0)
+            .FmtV(23) = _panelObjects(53).V(0)
+            ReDim .Fmt(.NumFmt)
+            For termNumber = 1 To .NumFmt
+                .Fmt(termNumber) = ListSamples.BuildDigitPattern(.FmtV(termNumber), .Dbl)
+            Next
 
             .Rob.Active = Math.Abs(_panelObjects(203).V(0))
             ' Robust fitting cannot be combined with subset selection (SSType 1 or 2), so the run
