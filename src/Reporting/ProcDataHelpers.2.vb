@@ -93,7 +93,8 @@ Partial Module ProcDataHelpers
                 Try
                     parsePos = 1
                     parseMsg = ""
-                    SpecParser.ParseBoundsPairs(parsePos, settings.Key, settings.Position, settings.Columns, settings.Rows, False, parseMsg)
+                    ' The row ranges go to the slice lists that FilterEvaluator.IsRowAllowedByRangeFilter reads.
+                    SpecParser.ParseBoundsPairs(parsePos, settings.RowList, settings.SliceCount, settings.SliceStart, settings.SliceEnd, False, parseMsg)
                 Catch ex As Exception
                     MessageBox.Show(ex.Message, StringTable.ReadString(389923), MessageBoxButtons.OK, MessageBoxIcon.Hand)
                     failed = True
