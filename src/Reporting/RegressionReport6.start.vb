@@ -355,6 +355,10 @@ Partial Friend NotInheritable Class RegressionReport6
                 StyleMapper.AppendLine(_panel.RichTextBox_Notes, StringTable.ReadString(922292))
 
                 _lineCount2 = 0
+                ' The report page lists the plots of this response only, so the plot counts start
+                ' again for each response, as RegressionReportWriter's single plot count does.
+                .NumHistos = 0 : .NumProbPlots = 0 : .NumYvsXPlots = 0 : .NumSerCorrPlots = 0 : .NumResidRowPlots = 0
+                .NumRStudHatPlots = 0 : .NumResidYhatPlots = 0 : .NumResidXPlots = 0 : .NumRStudXPlots = 0 : .NumPartResidXPlots = 0
 
                 ' Tables and plots are written only when the model was built and the spec check
                 ' passed. Otherwise this response adds nothing to the report.
