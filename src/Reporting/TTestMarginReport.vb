@@ -6,10 +6,13 @@ Namespace Reporting
 ''' first one of a pair), 17 the reference mean of a one-sample test or the second variable of a
 ''' pair, 2 the direction list, 45 the margin, 58 and 59 the two equivalence limits, 46 the alpha
 ''' level, 53 the confidence level, 7 to 10 the number formats, 21 the descriptive statistics, 22
-''' the t-test, 40 the normality tests with their level in 41, 63 the histogram (24, 25) and 64 the
-''' probability plot (28, 29). A paired test is the one-sample test of the differences of its two
-''' columns against zero. The steps and report rows are those of the two-sample member
-''' TwoSampleReport (414) for the same rows.
+''' the t-test, 23 the Wilcoxon signed-rank test with its exact (30), normal (31) and corrected (32)
+''' rows, 40 the normality tests with their level in 41, 63 the histogram (24, 25), 64 the
+''' probability plot (28, 29), 37 the scatter plot of a pair (35, 36) and 55 the symmetry plot
+''' (56, 57); the plot slots carry the labels of the paired t-test's (ReportBuilder4, procedure 21).
+''' A paired test is the one-sample test of the differences of its two columns against zero. The
+''' steps and report rows are those of the two-sample member TwoSampleReport (414) for the same
+''' rows, and of ReportBuilder4 for the signed-rank test and the two plots TwoSampleReport lacks.
 ''' </summary>
 Friend NotInheritable Class TTestMarginReport
 
@@ -56,6 +59,13 @@ Friend NotInheritable Class TTestMarginReport
     Private ShowNormality As Integer
     Private ShowHistogram As Integer
     Private ShowProbPlot As Integer
+    Private ShowSignedRank As Integer
+    Private ShowExact As Integer
+    Private ShowNormalApprox As Integer
+    Private ShowCorrected As Integer
+    Private ShowScatter As Integer
+    Private ShowSymmetry As Integer
+    Private SignedRank As Distributions.WilcoxonType
     Private ValuesOne() As Double
     Private ValuesTwo() As Double
     Private Differences() As Double
@@ -124,13 +134,19 @@ Friend NotInheritable Class TTestMarginReport
         ShowNormality = PanelObjects(40).V(0)
         ShowHistogram = PanelObjects(63).V(0)
         ShowProbPlot = PanelObjects(64).V(0)
+        ShowSignedRank = PanelObjects(23).V(0)
+        ShowExact = PanelObjects(30).V(0)
+        ShowNormalApprox = PanelObjects(31).V(0)
+        ShowCorrected = PanelObjects(32).V(0)
+        ShowScatter = If(IsPaired, CInt(PanelObjects(37).V(0)), 0)
+        ShowSymmetry = PanelObjects(55).V(0)
         StyleMapper.AppendLine(ReportPanel.RichTextBox_Notes, GlobalSettings.UpdateMessages(65))
         AutoReportModule.ResetDocumentState(ReportObject)
         GlobalSettings.CurrentSheetFormat.ExtraRows = 100
         ChartHelpers.PollForCancel()
         CollectSamples()
         ChartHelpers.PollForCancel()
-        plots.AllocateWmfNames(3)
+        plots.AllocateWmfNames(4)
         ComputeStatistics(plots)
         ChartHelpers.PollForCancel()
         WriteReport(plots)
@@ -278,6 +294,81 @@ XERROR:
             End With
             ChartHelpers.PollForCancel()
         End If
+        If ShowScatter <> 0 Then
+            ShowPairScatter(plots)
+            ChartHelpers.PollForCancel()
+        End If
+        If ShowSymmetry <> 0 Then
+            ShowSymmetryPlot(plots, sorted)
+            ChartHelpers.PollForCancel()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The first column against the second, one point a pair, as the paired t-test draws it (the
+    ''' second column on X).
+    ''' </summary>
+    Private Sub ShowPairScatter(ByRef plots As RegressionModule.WmfNameType)
+        Dim maker As Reporting2.ScatPlotMakeType
+        Dim n As Integer = CInt(SampleDiff.N)
+        Dim xValues(n), yValues(n) As Object
+        Dim groups(n) As Integer
+        Dim rowLabels(n), groupNames(1) As String
+        For i As Integer = 1 To n
+            xValues(i) = ValuesTwo(i)
+            yValues(i) = ValuesOne(i)
+        Next
+        maker.NumRows = n
+        maker.NumGroups = 1
+        maker.XVarNo = SecondVariable.VarNo
+        maker.YVarNo = FirstVariable.VarNo
+        plots.IdWmf = 3
+        With plots.Wmf(3)
+            CurveFitting.BuildScatterPlotInput(maker, .NumPlots, .WmfName, PanelObjects(35), CInt(PanelObjects(36).V(0)), xValues, yValues, Differences, groups, rowLabels, SecondName, FirstName, "", groupNames, ReportPanel)
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' The symmetry plot of the paired t-test (ReportBuilder4.ExportWmf): the i-th smallest and
+    ''' i-th largest sorted values paired, their spread on X and their midpoint on Y.
+    ''' </summary>
+    Private Sub ShowSymmetryPlot(ByRef plots As RegressionModule.WmfNameType, ByRef sorted() As Double)
+        Dim n As Integer = CInt(SampleDiff.N)
+        Dim half As Integer = n \ 2
+        If n < 4 Then Exit Sub
+        Dim parms As LegendStructures.SpInParmsType
+        Dim points(half) As LegendStructures.PlotArrayType
+        parms.Formtype = ZENDEZO.Enums._FormType.ScatPlotFrm1
+        parms.VariableLabels = VariableLabelCode
+        parms.EditInteractive = CInt(PanelObjects(57).V(0))
+        parms.NumGroups = 1
+        ReDim parms.GroupName(1)
+        parms.GroupName(1) = StringTable.ReadString(121486)
+        parms.Labels.XVar = StringTable.ReadString(834020)
+        parms.Labels.YVar = StringTable.ReadString(181901)
+        parms.Labels.LabelT = StringTable.ReadString(596590)
+        parms.Labels.LabelX = parms.Labels.XVar
+        parms.Labels.LabelY = parms.Labels.YVar
+        parms.Labels.GroupLabel = StringTable.ReadString(26756)
+        parms.OutMsg = parms.Labels.LabelT
+        parms.Labels.LoadVariableInfo(0, 0, 0)
+        parms.PlotSubType = PanelObjects(56).PlotSubType
+        parms.ShowRadiusPct = PanelObjects(56).ShowRadiusPct
+        parms.ShowAlpha = PanelObjects(56).ShowAlpha
+        parms.ShowNoInt = PanelObjects(56).ShowNoInt
+        parms.NumRows = half
+        For i As Integer = 1 To half
+            points(i).Text = i.ToString
+            points(i).W = 1
+            points(i).F = 1
+            points(i).Group = 1
+            points(i).X = sorted(n - i + 1) - sorted(i)
+            points(i).Y = (sorted(n - i + 1) + sorted(i)) / 2
+        Next
+        plots.IdWmf = 4
+        With plots.Wmf(4)
+            PlotRenderer3.ShowScatterPlotDialog(parms, points, .NumPlots, .WmfName, PanelObjects(56).V(0), ReportPanel)
+        End With
     End Sub
 
     ''' <summary>
@@ -319,18 +410,28 @@ XERROR:
         StyleMapper.AppendLine(ReportPanel.RichTextBox_Notes, Messages(90))
         If ShowDescriptives <> 0 Then WriteDescriptives()
         If ShowTTest <> 0 And SampleDiff.N > 1 Then WriteTTest()
-        If ShowNormality <> 0 And SampleDiff.N > 0 Then WriteNormality()
-        ' The plot lists as TwoSampleReport lists them: histograms, then probability plots.
-        With plots.Wmf(1)
-            If .NumPlots > 0 Then
-                ReportObject.FirstSectionTitle = 1
-                AutoReportModule.SyncState(.NumPlots, StringTable.ReadString(750657), 2, 3, 9, .WmfName, RulerCount, Messages, Rulers, Sections, ReportObject)
+        If ShowSignedRank <> 0 And SampleDiff.N > 0 Then
+            If TestForm = MarginForm.Equivalence Then
+                WriteSignedRank(2, LowerLimit)
+                WriteSignedRank(1, UpperLimit)
+            Else
+                WriteSignedRank(TailType, BoundValue)
             End If
-        End With
-        With plots.Wmf(2)
+        End If
+        If ShowNormality <> 0 And SampleDiff.N > 0 Then WriteNormality()
+        ' Histograms and probability plots are listed as TwoSampleReport lists them, the scatter
+        ' and symmetry plots as the paired t-test lists them.
+        ListPlots(plots, 1, 750657, 3, 9)
+        ListPlots(plots, 2, 598701, 3, 9)
+        ListPlots(plots, 3, 1210700, 79, 1)
+        ListPlots(plots, 4, 1210743, 79, 1)
+    End Sub
+
+    Private Sub ListPlots(ByRef plots As RegressionModule.WmfNameType, ByVal index As Integer, ByVal titleId As Integer, ByVal second As Integer, ByVal third As Integer)
+        With plots.Wmf(index)
             If .NumPlots > 0 Then
                 ReportObject.FirstSectionTitle = 1
-                AutoReportModule.SyncState(.NumPlots, StringTable.ReadString(598701), 2, 3, 9, .WmfName, RulerCount, Messages, Rulers, Sections, ReportObject)
+                AutoReportModule.SyncState(.NumPlots, StringTable.ReadString(titleId), 2, second, third, .WmfName, RulerCount, Messages, Rulers, Sections, ReportObject)
             End If
         End With
     End Sub
@@ -429,6 +530,55 @@ XERROR:
             label = StringTable.ReadString(1401366) & Format(Math.Abs(result.HypoValue), "")
         End If
         AutoReportModule.AppendValues(label, 0, ListSamples.FormatNumberValue(result.Diff, NumberFormat), 0, ListSamples.FormatNumberValue(result.SE, DecimalFormat), 0, ListSamples.FormatNumberValue(_valueCell, ProbFormat), 0, ListSamples.FormatNumberValue(result.df, StringTable.ReadString(5922)), 0, ListSamples.FormatNumberValue(_probCell, ZeroFormat), 0, Choose(_decision, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, ReportObject, "", 0)
+    End Sub
+
+    ''' <summary>
+    ''' The Wilcoxon signed-rank test of the sample against the reference plus the bound, written as
+    ''' the paired t-test writes it (ReportBuilder4): the rank summary, then the exact, normal and
+    ''' corrected rows chosen, each for the tail tested (1 lower, 2 upper).
+    ''' </summary>
+    Private Sub WriteSignedRank(ByVal tail As Integer, ByVal bound As Double)
+        Dim hypothesis As Double = ReferenceValue + bound
+        Dim label As String = StringTable.ReadString(If(tail = 1, 1210526, 1210557)) & Format(hypothesis, "")
+        Plots.ComputeSignedRankTest(CInt(SampleDiff.N), Differences, hypothesis, SignedRank, ReportPanel)
+        FillPageTitle()
+        AutoReportModule.SetReportTitleOnly(StringTable.ReadString(596526), 0, ReportObject)
+        AutoReportModule.SetTableSubTitle(StringTable.ReadString(1208626), ReportObject)
+        AutoReportModule.Invoke(StringTable.ReadString(825901), 0, StringTable.ReadString(207229), 0, StringTable.ReadString(671639), 0, StringTable.ReadString(132686), 0, StringTable.ReadString(843120), 0, StringTable.ReadString(826689), 0, ReportObject)
+        AutoReportModule.Invoke(StringTable.ReadString(999214), 0, StringTable.ReadString(822434), 0, StringTable.ReadString(822434), 0, StringTable.ReadString(843864), 0, StringTable.ReadString(843881), 0, StringTable.ReadString(843851), 0, ReportObject)
+        AutoReportModule.AppendValues(SignedRank.SumRanks, FieldWidth, SignedRank.MeanRanks, FieldWidth, SignedRank.StddevRanks, FieldWidth, SignedRank.NumZeros, FieldWidth, SignedRank.NumTieSets, FieldWidth, SignedRank.Multiplicity, FieldWidth, ReportObject, "", 0)
+        If ShowExact + ShowNormalApprox + ShowCorrected = 0 Then
+            EndTable(MatrixPrintHelpers.Defaults.Left)
+            Exit Sub
+        End If
+        ReportObject.AutoReport.LinesOnReportAdjustment = 11 + 4 * (ShowExact + ShowNormalApprox + ShowCorrected)
+        AutoReportModule.ApplyKeepTogetherLayout(ReportObject, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.KeepWithNext, ZENDEZO.Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
+        AutoReportModule.SetReportTitleOnly(StringTable.ReadString(596526), 0, ReportObject)
+        AutoReportModule.SetTableSubTitle(StringTable.ReadString(826099), ReportObject)
+        AutoReportModule.Invoke("", 0, StringTable.ReadString(823507), 0, "", 0, StringTable.ReadString(999337), 0, StringTable.ReadString(822485), 0, ReportObject)
+        AutoReportModule.Invoke(StringTable.ReadString(894828), 0, StringTable.ReadString(823530), 0, StringTable.ReadString(823047), 0, StringTable.ReadString(825938), 0, StringTable.ReadString(918874) & ListSamples.FormatNumberValue(Alpha, StringTable.ReadString(293613)) & StringTable.ReadString(244240), 0, ReportObject)
+        ' The exact probability stands only without tie sets, as in the paired t-test.
+        If ShowExact <> 0 Then WriteRankRow(999509, label, Nothing, If(SignedRank.NumTieSets = 0, TailOf(SignedRank.ExactProb, tail), Nothing))
+        If ShowNormalApprox <> 0 Then WriteRankRow(761121, label, TailOf(SignedRank.Z, tail), TailOf(SignedRank.ZProb, tail))
+        If ShowCorrected <> 0 Then WriteRankRow(999522, label, TailOf(SignedRank.zcc, tail), TailOf(SignedRank.ZccProb, tail))
+        If ShowExact <> 0 Then AutoReportModule.AddFooterText(StringTable.ReadString(1208708), 0, ReportObject, 0)
+        AutoReportModule.SetColumnJustifications(New Integer() {3, 4}, MatrixPrintHelpers.Defaults.Center, ReportObject)
+        AutoReportModule.ApplyKeepTogetherLayout(ReportObject, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.EndOfGroup, ZENDEZO.Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
+    End Sub
+
+    Private Shared Function TailOf(ByRef value As GroupSequentialModule.Hypo2Type, ByVal tail As Integer) As Object
+        Return If(tail = 1, value.Lower, value.Upper)
+    End Function
+
+    ''' <summary>
+    ''' A blank statistic or probability leaves its cell and the decision empty; -1.7E+308 is the
+    ''' signed-rank routines' mark for no result (the exact test above its table size).
+    ''' </summary>
+    Private Sub WriteRankRow(ByVal labelId As Integer, ByVal hypothesis As String, ByVal statistic As Object, ByVal probability As Object)
+        Dim decision As String = ""
+        If probability IsNot Nothing AndAlso CDbl(probability) = -1.7E+308 Then probability = Nothing
+        If probability IsNot Nothing Then decision = If(CDbl(probability) <= Alpha, StringTable.ReadString(202321), StringTable.ReadString(202328))
+        AutoReportModule.AppendValues(StringTable.ReadString(labelId), 0, hypothesis, 0, If(statistic Is Nothing, "", ListSamples.FormatNumberValue(statistic, ProbFormat)), 0, If(probability Is Nothing, "", ListSamples.FormatNumberValue(probability, ZeroFormat)), 0, decision, 0, ReportObject, "", 0)
     End Sub
 
     ''' <summary>The normality table of TwoSampleReport for the analysed sample, judged at ProbeValue.</summary>
