@@ -109,16 +109,16 @@ Friend NotInheritable Class TTestMarginReport
         FieldWidth = 2
         ListSamples.LoadDefaultSizes(VariableLabelCode, FlagValue)
         FirstVariable.VarNo = SpecParser.ParseSingleIndex(1, PanelObjects(16).V(0))
+        If FirstVariable.VarNo <= 0 Then GoTo BAIL
         FirstName = VariableName(FirstVariable.VarNo)
         If IsPaired Then
             SecondVariable.VarNo = SpecParser.ParseSingleIndex(1, PanelObjects(17).V(0))
-            If FirstVariable.VarNo <= 0 Or SecondVariable.VarNo <= 0 Then GoTo BAIL
+            If SecondVariable.VarNo <= 0 Then GoTo BAIL
             SecondName = VariableName(SecondVariable.VarNo)
             ReferenceValue = 0
             ' The differences are named as the page title names the difference of two samples.
             SampleName = StringTable.ReadString(37525) & FirstName & StringTable.ReadString(1210901) & SecondName & StringTable.ReadString(37224)
         Else
-            If FirstVariable.VarNo <= 0 Then GoTo BAIL
             ReferenceValue = SpecialFunctions.ToDouble2(PanelObjects(17).V(0))
             SecondName = Format(ReferenceValue, "")
             SampleName = FirstName
@@ -272,6 +272,8 @@ XERROR:
         Dim sorted() As Double = DirectCast(Differences.Clone, Double())
         ArraySorter.SortLeadingDoubles(CInt(SampleDiff.N), sorted)
         ShapiroWilk.Compute(CInt(SampleDiff.N), sorted, SwValue, SwProb, errorCode)
+        ' The plots of differences name no column, as the paired t-test draws them.
+        Dim plotVariable As Integer = If(IsPaired, 0, FirstVariable.VarNo)
         If TestForm = MarginForm.Equivalence Then
             ' Two one-sided tests: above the lower limit (upper tail) and below the upper limit
             ' (lower tail).
@@ -283,14 +285,14 @@ XERROR:
         If ShowHistogram <> 0 Then
             plots.IdWmf = 1
             With plots.Wmf(1)
-                PlotRenderer2.ShowHistogram("", PanelObjects(24).V(0), CInt(PanelObjects(25).V(0)), PanelObjects(24).PlotSubType, .NumPlots, .WmfName, CInt(SampleDiff.N), Differences, StringTable.ReadString(943908) & SampleName, SampleName, ReportPanel, FirstVariable.VarNo)
+                PlotRenderer2.ShowHistogram("", PanelObjects(24).V(0), CInt(PanelObjects(25).V(0)), PanelObjects(24).PlotSubType, .NumPlots, .WmfName, CInt(SampleDiff.N), Differences, StringTable.ReadString(943908) & SampleName, SampleName, ReportPanel, plotVariable)
             End With
             ChartHelpers.PollForCancel()
         End If
         If ShowProbPlot <> 0 Then
             plots.IdWmf = 2
             With plots.Wmf(2)
-                PlotRenderer2.ShowProbPlot(PanelObjects(28), PanelObjects(29), VariableLabelCode, .NumPlots, .WmfName, CInt(SampleDiff.N), Differences, SampleName, ReportPanel, 1, 0.0#, FirstVariable.VarNo)
+                PlotRenderer2.ShowProbPlot(PanelObjects(28), PanelObjects(29), VariableLabelCode, .NumPlots, .WmfName, CInt(SampleDiff.N), Differences, SampleName, ReportPanel, 1, 0.0#, plotVariable)
             End With
             ChartHelpers.PollForCancel()
         End If
@@ -505,14 +507,22 @@ XERROR:
         EndTable(MatrixPrintHelpers.Defaults.Left)
     End Sub
 
+    ''' <summary>
+    ''' TwoSampleReport prints its bound without sign: -margin under the lower-tail wording, +margin
+    ''' under the upper-tail one. ShownBound keeps that rule for bounds of either sign.
+    ''' </summary>
+    Private Shared Function ShownBound(ByVal tail As Integer, ByVal bound As Double) As String
+        Return Format(If(tail = 1, -bound, bound), "")
+    End Function
+
     Private Sub WriteHypothesis(ByVal tail As Integer, ByVal bound As Double)
         Select Case tail
             Case 1
                 AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1395108), 0, ReportObject, 3)
-                AutoReportModule.AppendFormattedNumber(StringTable.ReadString(993241), 0, StringTable.ReadString(37525) & FirstName & StringTable.ReadString(1400836) & SecondName & StringTable.ReadString(1400896) & Format(Math.Abs(bound), ""), 0, ReportObject, 3)
+                AutoReportModule.AppendFormattedNumber(StringTable.ReadString(993241), 0, StringTable.ReadString(37525) & FirstName & StringTable.ReadString(1400836) & SecondName & StringTable.ReadString(1400896) & ShownBound(tail, bound), 0, ReportObject, 3)
             Case 2
                 AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1395031), 0, ReportObject, 3)
-                AutoReportModule.AppendFormattedNumber(StringTable.ReadString(993241), 0, StringTable.ReadString(37525) & FirstName & StringTable.ReadString(1400885) & SecondName & StringTable.ReadString(1400847) & Format(Math.Abs(bound), ""), 0, ReportObject, 3)
+                AutoReportModule.AppendFormattedNumber(StringTable.ReadString(993241), 0, StringTable.ReadString(37525) & FirstName & StringTable.ReadString(1400885) & SecondName & StringTable.ReadString(1400847) & ShownBound(tail, bound), 0, ReportObject, 3)
         End Select
     End Sub
 
@@ -524,10 +534,10 @@ XERROR:
         Dim label As String
         If tail = 1 Then
             MultiGroupAnalysis.ClassifyBound(result.TValue, result.TprobLower, _valueCell, _probCell, Alpha, _decision)
-            label = StringTable.ReadString(1401345) & Format(Math.Abs(result.HypoValue), "")
+            label = StringTable.ReadString(1401345) & ShownBound(tail, result.HypoValue)
         Else
             MultiGroupAnalysis.ClassifyBound(result.TValue, result.TprobUpper, _valueCell, _probCell, Alpha, _decision)
-            label = StringTable.ReadString(1401366) & Format(Math.Abs(result.HypoValue), "")
+            label = StringTable.ReadString(1401366) & ShownBound(tail, result.HypoValue)
         End If
         AutoReportModule.AppendValues(label, 0, ListSamples.FormatNumberValue(result.Diff, NumberFormat), 0, ListSamples.FormatNumberValue(result.SE, DecimalFormat), 0, ListSamples.FormatNumberValue(_valueCell, ProbFormat), 0, ListSamples.FormatNumberValue(result.df, StringTable.ReadString(5922)), 0, ListSamples.FormatNumberValue(_probCell, ZeroFormat), 0, Choose(_decision, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, ReportObject, "", 0)
     End Sub
