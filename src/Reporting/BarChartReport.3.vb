@@ -13,8 +13,8 @@ Partial Friend NotInheritable Class BarChartReport
         Dim lastRow As Integer
         Dim row As Integer
 
-        LimitRows(_parameters.RowStop, _parameters.CalcRows)
-        LimitRows(_parameters.RowStop, _parameters.ChartRows)
+        ControlChartRules.SetRowRange(_parameters.RowStop, _parameters.CalcRows)
+        ControlChartRules.SetRowRange(_parameters.RowStop, _parameters.ChartRows)
         _parameters.First = _parameters.CalcRows.First
         _parameters.Last = _parameters.CalcRows.Last
         If _parameters.ChartRows.Last > _parameters.Last Then

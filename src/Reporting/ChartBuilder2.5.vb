@@ -24,7 +24,7 @@ Namespace Reporting
 				_parameters.SubgroupSize = 0
 				For CurrentRow = _parameters.First To _parameters.Last
 					If FilterEvaluator.CanShowRow(CurrentRow, True) Then
-						IsValidSample = IsValidRow(CurrentRow)
+						IsValidSample = IsRowIncluded(CurrentRow)
 						If IsValidSample Then
 							' Stays pending until a row with a non-empty group value is seen, so
 							' leading empty values are skipped.
@@ -66,7 +66,7 @@ Namespace Reporting
 				MaxRowIndex = 1
 				For CurrentRow = _parameters.First To _parameters.Last
 					If FilterEvaluator.CanShowRow(CurrentRow, True) Then
-						IsValidSample = IsValidRow(CurrentRow)
+						IsValidSample = IsRowIncluded(CurrentRow)
 						If IsValidSample Then
 							count += 1
 							' For example, size 5 and 12 valid rows give 3 subgroups, with 2
@@ -121,7 +121,7 @@ Namespace Reporting
 			If _parameters.SubgroupType = 0 Then
 				For CurrentRow = _parameters.First To _parameters.Last
 					If FilterEvaluator.CanShowRow(CurrentRow, True) Then
-						IsValidSample = IsValidRow(CurrentRow)
+						IsValidSample = IsRowIncluded(CurrentRow)
 						If IsValidSample Then
 							If FirstRowPending Then
 								groupVal.Row = CurrentRow
@@ -197,7 +197,7 @@ Namespace Reporting
 				position = 0
 				For CurrentRow = _parameters.First To _parameters.Last
 					If FilterEvaluator.CanShowRow(CurrentRow, True) Then
-						IsValidSample = IsValidRow(CurrentRow)
+						IsValidSample = IsRowIncluded(CurrentRow)
 						If IsValidSample Then
 							position += 1
 							' The first subgroup takes its labels here because the rollover below

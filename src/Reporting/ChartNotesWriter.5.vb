@@ -21,7 +21,7 @@ Partial Friend NotInheritable Class ChartNotesWriter
             _parameters.SubgroupSize = 0
             For _bandCount = _parameters.First To _parameters.Last
                 If FilterEvaluator.CanShowRow(_bandCount, True) Then
-                    _isDirty = VarIsVisible(_bandCount)
+                    _isDirty = IsRowIncluded(_bandCount)
                     If _isDirty = True Then
                         ' Until a row with a non-empty subgroup value is found, each visible row
                         ' restarts the count.
@@ -65,7 +65,7 @@ Partial Friend NotInheritable Class ChartNotesWriter
             _maxGroups = 1
             For _bandCount = _parameters.First To _parameters.Last
                 If FilterEvaluator.CanShowRow(_bandCount, True) Then
-                    _isDirty = VarIsVisible(_bandCount)
+                    _isDirty = IsRowIncluded(_bandCount)
                     If _isDirty = True Then
                         NumRowsInSubGroup = NumRowsInSubGroup + 1
                         If NumRowsInSubGroup > _parameters.SubgroupSize Then
@@ -122,7 +122,7 @@ Partial Friend NotInheritable Class ChartNotesWriter
         If _parameters.SubgroupType = 0 Then '****** COLUMN == 0 ******
             For _bandCount = _parameters.First To _parameters.Last
                 If FilterEvaluator.CanShowRow(_bandCount, True) Then
-                    _isDirty = VarIsVisible(_bandCount)
+                    _isDirty = IsRowIncluded(_bandCount)
                     If _isDirty = True Then
                         If _firstValue = True Then
                             SubGroupValType.Row = _bandCount
@@ -203,7 +203,7 @@ Partial Friend NotInheritable Class ChartNotesWriter
             ColCount = 0
             For _bandCount = _parameters.First To _parameters.Last
                 If FilterEvaluator.CanShowRow(_bandCount, True) Then
-                    _isDirty = VarIsVisible(_bandCount)
+                    _isDirty = IsRowIncluded(_bandCount)
                     If _isDirty = True Then
                         ColCount = ColCount + 1
                         ' The first subgroup's labels come from its first visible row. Later

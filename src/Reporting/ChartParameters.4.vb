@@ -8,8 +8,8 @@ Namespace Reporting
         ''' </summary>
         Private Sub ComputeChartData()
             '  Find the first and last rows to be analyzed.
-            FindStopRows(_chartParams.RowStop, _chartParams.CalcRows)
-            FindStopRows(_chartParams.RowStop, _chartParams.ChartRows)
+            ControlChartRules.SetRowRange(_chartParams.RowStop, _chartParams.CalcRows)
+            ControlChartRules.SetRowRange(_chartParams.RowStop, _chartParams.ChartRows)
             ' The analyzed span is the union of the calculation rows and the chart rows, so First
             ' and Last cover both ranges.
             _chartParams.First = _chartParams.CalcRows.First

@@ -22,7 +22,7 @@ Partial Friend NotInheritable Class ControlChartBuilder
             ' subgroups, not two.
             For CurrentRow = _chartParams.First To _chartParams.Last
                 If FilterEvaluator.CanShowRow(CurrentRow, True) Then
-                    IncludeRow = EvaluateRow(CurrentRow)
+                    IncludeRow = IsRowIncluded(CurrentRow)
                     If IncludeRow Then
                         ' IsEnabled stays True until the first row with a non-blank subgroup
                         ' value, so earlier blank rows only restart the counts.
@@ -68,7 +68,7 @@ Partial Friend NotInheritable Class ControlChartBuilder
             Level = 1
             For CurrentRow = _chartParams.First To _chartParams.Last
                 If FilterEvaluator.CanShowRow(CurrentRow, True) Then
-                    IncludeRow = EvaluateRow(CurrentRow)
+                    IncludeRow = IsRowIncluded(CurrentRow)
                     If IncludeRow Then
                         seqCount = seqCount + 1
                         If seqCount > _chartParams.SubgroupSize Then
@@ -129,7 +129,7 @@ Partial Friend NotInheritable Class ControlChartBuilder
             'Case of program determined subgroup size
             For CurrentRow = _chartParams.First To _chartParams.Last
                 If FilterEvaluator.CanShowRow(CurrentRow, True) Then
-                    IncludeRow = EvaluateRow(CurrentRow)
+                    IncludeRow = IsRowIncluded(CurrentRow)
                     If IncludeRow Then
                         If IsEnabled = True Then
                             'start counting this subgroup
@@ -220,7 +220,7 @@ Partial Friend NotInheritable Class ControlChartBuilder
             groupCount = 0
             For CurrentRow = _chartParams.First To _chartParams.Last
                 If FilterEvaluator.CanShowRow(CurrentRow, True) Then
-                    IncludeRow = EvaluateRow(CurrentRow)
+                    IncludeRow = IsRowIncluded(CurrentRow)
                     If IncludeRow Then
                         groupCount = groupCount + 1
                         ' The first row sets the labels for subgroup 1. Each later subgroup gets

@@ -1,8 +1,8 @@
 Namespace Reporting
     Partial Friend NotInheritable Class ControlChartBuilder4
         Private Sub CalculateChartData()
-            CopyRows(_chartParams.RowStop, _chartParams.CalcRows)
-            CopyRows(_chartParams.RowStop, _chartParams.ChartRows)
+            ControlChartRules.SetRowRange(_chartParams.RowStop, _chartParams.CalcRows)
+            ControlChartRules.SetRowRange(_chartParams.RowStop, _chartParams.ChartRows)
 
             ' Compute first and last.
             _chartParams.First = _chartParams.CalcRows.First

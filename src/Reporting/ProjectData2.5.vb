@@ -34,7 +34,7 @@ Namespace Reporting
                 ' RecordRowInSegments reads the row from it.
                 For _currentRow = _parameters.First To _parameters.Last
                     If FilterEvaluator.CanShowRow(_currentRow, True) Then
-                        _isEnabled = RowInSubsetQC(_currentRow)
+                        _isEnabled = IsRowIncluded(_currentRow)
                         If _isEnabled Then
                             ' Leading rows with a blank subgroup value keep this branch active, so
                             ' counting starts at the first non-blank value.
@@ -76,7 +76,7 @@ Namespace Reporting
                 _maxRows = 1
                 For _currentRow = _parameters.First To _parameters.Last
                     If FilterEvaluator.CanShowRow(_currentRow, True) Then
-                        _isEnabled = RowInSubsetQC(_currentRow)
+                        _isEnabled = IsRowIncluded(_currentRow)
                         If _isEnabled Then
                             J = J + 1
                             If J > _parameters.SubgroupSize Then
@@ -136,7 +136,7 @@ Namespace Reporting
             If _parameters.SubgroupType = 0 Then '--- Constant Size Subgroups
                 For _currentRow = _parameters.First To _parameters.Last
                     If FilterEvaluator.CanShowRow(_currentRow, True) Then
-                        _isEnabled = RowInSubsetQC(_currentRow)
+                        _isEnabled = IsRowIncluded(_currentRow)
                         If _isEnabled Then
                             If _firstRowPending Then
                                 ValVarType.Row = _currentRow
@@ -215,7 +215,7 @@ Namespace Reporting
                 m = 0
                 For _currentRow = _parameters.First To _parameters.Last
                     If FilterEvaluator.CanShowRow(_currentRow, True) Then
-                        _isEnabled = RowInSubsetQC(_currentRow)
+                        _isEnabled = IsRowIncluded(_currentRow)
                         If _isEnabled Then
                             m = m + 1
                             ' The very first row gets its labels here because the rollover below

@@ -4,8 +4,8 @@ Namespace Reporting
     Partial Friend NotInheritable Class XbarChartBuilder2
 
         Private Sub BuildChartData()
-            ResolveRowRange(_chartParams.RowStop, _chartParams.CalcRows)
-            ResolveRowRange(_chartParams.RowStop, _chartParams.ChartRows)
+            ControlChartRules.SetRowRange(_chartParams.RowStop, _chartParams.CalcRows)
+            ControlChartRules.SetRowRange(_chartParams.RowStop, _chartParams.ChartRows)
             _chartParams.First = _chartParams.CalcRows.First
             _chartParams.Last = _chartParams.CalcRows.Last
             If _chartParams.ChartRows.Last > _chartParams.Last Then
