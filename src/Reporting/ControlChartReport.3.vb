@@ -47,7 +47,7 @@ Friend NotInheritable Partial Class ControlChartReport
 		'***************************************************************************
 		CriticalValueTable.ResetOmnibusResult(_normTestC)
 		'***************************************************************************
-		Plots.Specify_Hypo_Prob(_wilcoxonData)
+		Plots.ResetTestResult(_wilcoxonData)
 		'***************************************************************************
 		_wilcoxonData.HypoProb = _hypothesisProbability
 
@@ -85,7 +85,7 @@ Friend NotInheritable Partial Class ControlChartReport
 			MultiGroupAnalysis.RunBootstrapAlternate(_chartArray(0), _panelForm)
 		End If
 		'***************************************************************************
-		Plots.RunWilcoxonTest(CInt(_meanStats.N), _sortedValues, _criticalValue, _wilcoxonData, _panelForm)
+		Plots.ComputeSignedRankTest(CInt(_meanStats.N), _sortedValues, _criticalValue, _wilcoxonData, _panelForm)
 		If (_drawPlotFlag <> 0) Then
 			GroupStatisticsModule.InitializeGroupStatistics(_t2Data, _meanStats.N, _limitInfo.Intercept, _sortedValues, _panelForm)
 		End If
