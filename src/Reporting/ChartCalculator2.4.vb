@@ -357,7 +357,7 @@ Partial Friend NotInheritable Class ChartCalculator2
 
                     ' Rows filtered out, or without limits, add nothing.
                     If FilterEvaluator.CanShowRow(_resultCount, True) Then
-                        _isSorted = LimitsExist(_resultCount)
+                        _isSorted = IsRowIncluded(_resultCount)
 
                         If _isSorted Then
                             ProcDataHelpers.LoadRowValuesOrBlank(_resultCount, _cellIndex, _valueItems, _rawObjects, _responseCount)

@@ -427,7 +427,7 @@ Partial Friend NotInheritable Class ControlChartBuilder3
             ' subgroups.
             If ((FilterEvaluator.CanShowRow(_matrixRows, True))) Then
 
-               _isCalibrated = MeetsAllCriteria(_matrixRows)   '- Check to see if this row matches all the INCLUDE criteria
+               _isCalibrated = IsRowIncluded(_matrixRows)   '- Check to see if this row matches all the INCLUDE criteria
 
                If ((_isCalibrated)) Then
                   ProcDataHelpers.LoadRowValuesOrBlank(_matrixRows, _columnWidth, _cellValueTypes, _metadataValues, _firstColumn)
