@@ -279,7 +279,7 @@ Namespace Reporting
                 If Len(_modelResults.FormError) > 0 Then GoTo FormErrorExit
                 RegressionCalculations.ComputeCorrelations(_modelResults, _panelForm)
                 If Len(_modelResults.FormError) > 0 Then GoTo FormErrorExit
-                RegressionReport4.ValidateModel(_modelResults, _panelForm)
+                RegressionReport4.CheckModelRank(_modelResults, _panelForm)
                 If Not (_modelResults.ErrorSpec <> 0) Then
 
                     ' With fewer observations than NAX1 only a message is shown and no

@@ -292,7 +292,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
                     If Len(.FormError) > 0 Then GoTo L2
                     RegressionCalculations.ComputeCorrelations(_modelResult, _panel)
                     If Len(.FormError) > 0 Then GoTo L2
-                    RegressionReport4.ValidateModelSpec(_modelResult, _panel)
+                    RegressionReport4.CheckModelRank(_modelResult, _panel)
                     If .ErrorSpec = 0 Then
                         ' With fewer observations than NAX1, only a message is shown and no
                         ' coefficients are solved for this response.
