@@ -52,6 +52,9 @@ Partial Module RegressionReport4
     ''' RegressionEngine.FitRegression does: forward elimination on the packed DataMatrix, then
     ''' back-substitution against the Y column, then the intercept from the means. A pivot at or
     ''' below ChartScale is zeroed and its coefficient stays 0; with no intercept Beta(0) is 0.
+    ''' ModelBuilder2.ComputeStatistics, which follows, reads what this leaves: the inverse of the
+    ''' active X block in ConstraintMatrix (same packed slots), and the residual sum of squares,
+    ''' the eliminated Y diagonal, in AmatYY and DataMatrix(NNr, NNc).
     ''' </summary>
     Public Sub SolveCoefficients(ByRef MR As PlotStructures.MRType)
         Dim i As Integer, j As Integer, k As Integer, l As Integer, m As Integer, M1 As Integer
@@ -62,6 +65,24 @@ Partial Module RegressionReport4
         Dim AX1 As Double
 
         ReDim MR.Mat.Beta(MR.MC)
+
+        ' Inverse of the active X block, taken before the elimination changes DataMatrix.
+        If MR.NAX > 0 Then
+            Dim size As Integer = MR.NAX
+            Dim determinant As Double
+            Dim inverse(size, size) As Double
+            For i = 1 To size
+                For j = 1 To size
+                    inverse(i, j) = MR.Mat.DataMatrix(MR.IR(MR.Indices(i), MR.Indices(j)), MR.IC(MR.Indices(i), MR.Indices(j)))
+                Next j
+            Next i
+            Call MatrixPrintHelpers.InvertWithDeterminant(inverse, size, determinant, GlobalSettings.ChartScale)
+            For i = 1 To size
+                For j = i To size
+                    MR.Mat.ConstraintMatrix(MR.IR(MR.Indices(i), MR.Indices(j)), MR.IC(MR.Indices(i), MR.Indices(j))) = inverse(i, j)
+                Next j
+            Next i
+        End If
         ChartHelpers.PollForCancel()
 
         For k = 2 To MR.NAX1
@@ -122,6 +143,50 @@ Partial Module RegressionReport4
             MR.Mat.Beta(0) = MR.Mat.Beta(0) - MR.Mat.Mean(k) * MR.Mat.Beta(k)
         Next i
         If MR.Mdl.NoInt = 1 Or Math.Abs(MR.Mat.Beta(0)) < GlobalSettings.ChartScale Then MR.Mat.Beta(0) = 0
+
+        MR.AmatYY = MR.Mat.DataMatrix(MR.NNr, MR.NNc)
+    End Sub
+
+    ''' <summary>
+    ''' Fitted value and leverage of the observation in OBS (built by BuildObservation) for the
+    ''' solved model: Row.Yhat = Beta(0) + sum of Beta(k) * Xd(k) over the active X, and Row.Hat =
+    ''' d' C d, with C the inverse in ConstraintMatrix and d the X values less their means, plus
+    ''' 1 / SumWeights with an intercept; then times the weight when it is positive, as
+    ''' RegressionCalculations.ComputeObservationStats forms the leverage. For an all-zero row
+    ''' with an intercept, Hat is the variance multiplier of the intercept. A missing X value makes
+    ''' both -1.7E+308.
+    ''' </summary>
+    Public Sub ComputeInfluence(ByRef RowNum As Integer, ByRef MR As PlotStructures.MRType, ByRef OBS As AnalysisModels.MLObsType)
+        Dim i As Integer, j As Integer, k As Integer, m As Integer
+        Dim di As Double, dj As Double
+        Dim yhat As Double = MR.Mat.Beta(0)
+        Dim hat As Double = 0
+
+        For i = 1 To MR.NAX
+            If OBS.Xd(MR.Indices(i)) = -1.7E+308 Then
+                MR.Row.Yhat = -1.7E+308
+                MR.Row.Hat = -1.7E+308
+                Exit Sub
+            End If
+        Next i
+
+        For i = 1 To MR.NAX
+            k = MR.Indices(i)
+            yhat += MR.Mat.Beta(k) * OBS.Xd(k)
+            di = OBS.Xd(k)
+            If MR.Mdl.NoInt = 0 Then di -= MR.Mat.Mean(k)
+            For j = 1 To MR.NAX
+                m = MR.Indices(j)
+                dj = OBS.Xd(m)
+                If MR.Mdl.NoInt = 0 Then dj -= MR.Mat.Mean(m)
+                hat += di * dj * MR.Mat.ConstraintMatrix(MR.IR(k, m), MR.IC(k, m))
+            Next j
+        Next i
+        If MR.Mdl.NoInt = 0 AndAlso MR.SumWeights > 0 Then hat += 1 / MR.SumWeights
+        If OBS.Weight > 0 Then hat *= OBS.Weight
+
+        MR.Row.Yhat = yhat
+        MR.Row.Hat = hat
     End Sub
 
 End Module
