@@ -1211,7 +1211,7 @@ Namespace Reporting
             'Initialize the conditions for the best model.
             Call RegressionCalculations.AccumulateSums(MR, MF)
             Call RegressionCalculations.ComputeCorrelations(MR, MF)
-            Call RegressionReport4.BuildTermList(MR, MF)
+            Call RegressionReport4.CheckModelRank(MR, MF)
 
             Dim temp As LogLinearModels.MRSubMDLType, subM As LogLinearModels.MRSubMDLType
             Dim R2CheckBest As Double
