@@ -297,5 +297,109 @@ Namespace Reporting
             Return subset
         End Function
 
+        ''' <summary>
+        ''' Randomization study of the two-group T², run as GroupStatisticsModule.RunMonteCarlo
+        ''' runs the one-group one: each of samples 2 to MCSamples deals the group labels of the
+        ''' records out again at random (sample 1 is the data as observed), and T2MCProb(0) ends
+        ''' as the share of samples whose T² is at least the observed one, T2MCProb(i) the same
+        ''' for the |t| of variable i alone (T2O(i).T). With no samples requested nothing is done.
+        ''' </summary>
+        Public Sub ReportT2Results(ByRef data As TslsDefinitions.T2Type, ByRef records() As TslsDefinitions.Observation, ByRef panel As ZENDEZO.PanelFrm)
+            Dim sample As Integer, varIndex As Integer, k As Integer, swap As Integer
+            Dim numXs As Integer = data.NumXs
+            Dim nobs As Integer = data.Nobs
+            If data.MCSamples = 0 OrElse nobs < 2 Then Exit Sub
+
+            ReDim data.t2.T2MCProb(numXs)
+            ReDim data.t2.T2MCCnt(numXs)
+            For varIndex = 0 To numXs
+                data.t2.T2MCProb(varIndex) = 1
+                data.t2.T2MCCnt(varIndex) = 1
+            Next varIndex
+            data.t2.T2MCCProb = -1.7E+308
+
+            Dim labels(nobs) As Integer
+            For k = 1 To nobs
+                labels(k) = records(k).Position
+            Next k
+
+            Dim groups(2) As TslsDefinitions.T2GroupType
+            For sample = 2 To data.MCSamples
+                If sample Mod 200 = 0 Then Call ChartHelpers.PollForCancel()
+
+                ' Fisher-Yates shuffle of the group labels.
+                For k = nobs To 2 Step -1
+                    Dim j As Integer = 1 + CInt(Math.Floor(TextBuilder.NextDouble() * k))
+                    If j > k Then j = k
+                    swap = labels(k) : labels(k) = labels(j) : labels(j) = swap
+                Next k
+
+                BuildShuffledGroups(data, records, labels, groups)
+                Dim shuffled As TslsDefinitions.T2ResultsType
+                ComputeT2Statistic(numXs, groups, shuffled)
+                If shuffled.t2 <> -1.7E+308 Then
+                    If data.t2.t2 <= shuffled.t2 Then data.t2.T2MCProb(0) = data.t2.T2MCProb(0) + 1
+                    data.t2.T2MCCnt(0) = data.t2.T2MCCnt(0) + 1
+                End If
+
+                For varIndex = 1 To numXs
+                    Dim spread As Double = groups(0).Vc(varIndex, varIndex) * (1.0# / groups(1).N + 1.0# / groups(2).N)
+                    If spread > 0 AndAlso data.T2O IsNot Nothing AndAlso varIndex <= UBound(data.T2O) Then
+                        Dim control As Double = Math.Abs(groups(1).Mean(varIndex) - groups(2).Mean(varIndex)) / Math.Sqrt(spread)
+                        If data.T2O(varIndex).T <= control Then data.t2.T2MCProb(varIndex) = data.t2.T2MCProb(varIndex) + 1
+                        data.t2.T2MCCnt(varIndex) = data.t2.T2MCCnt(varIndex) + 1
+                    End If
+                Next varIndex
+            Next sample
+
+            For varIndex = 0 To numXs
+                If data.t2.T2MCCnt(varIndex) > 0 Then data.t2.T2MCProb(varIndex) = data.t2.T2MCProb(varIndex) / data.t2.T2MCCnt(varIndex) Else data.t2.T2MCProb(varIndex) = -1.7E+308
+            Next varIndex
+        End Sub
+
+        ''' <summary>
+        ''' Means of groups 1 and 2 under the given labels, and in groups(0).Vc the pooled
+        ''' variance-covariance matrix (deviations from each group's own mean over n1 + n2 - 2).
+        ''' </summary>
+        Private Sub BuildShuffledGroups(ByRef data As TslsDefinitions.T2Type, ByRef records() As TslsDefinitions.Observation, ByRef labels() As Integer, ByRef groups() As TslsDefinitions.T2GroupType)
+            Dim numXs As Integer = data.NumXs
+            Dim g As Integer, k As Integer, r As Integer, c As Integer
+            For g = 0 To 2
+                groups(g).N = 0
+                ReDim groups(g).Mean(numXs)
+                ReDim groups(g).Vc(numXs, numXs)
+            Next g
+            For k = 1 To data.Nobs
+                g = labels(k)
+                groups(g).N += 1
+                groups(0).N += 1
+                For r = 1 To numXs
+                    groups(g).Mean(r) += records(k).Values(r)
+                Next r
+            Next k
+            For g = 1 To 2
+                If groups(g).N > 0 Then
+                    For r = 1 To numXs
+                        groups(g).Mean(r) /= groups(g).N
+                    Next r
+                End If
+            Next g
+            For k = 1 To data.Nobs
+                g = labels(k)
+                For r = 1 To numXs
+                    For c = r To numXs
+                        groups(0).Vc(r, c) += (records(k).Values(r) - groups(g).Mean(r)) * (records(k).Values(c) - groups(g).Mean(c))
+                    Next c
+                Next r
+            Next k
+            Dim degrees As Double = groups(0).N - 2
+            For r = 1 To numXs
+                For c = r To numXs
+                    If degrees > 0 Then groups(0).Vc(r, c) /= degrees
+                    groups(0).Vc(c, r) = groups(0).Vc(r, c)
+                Next c
+            Next r
+        End Sub
+
     End Module
 End Namespace
