@@ -97,7 +97,7 @@ Partial Friend NotInheritable Class RegressionReport8
 
                 Call RegressionEngine.InitializeDimensions(TheMdl, RegSaveForm)
                 If Len(TheMdl.FormError) > 0 Then GoTo ErrorExit
-                Call RegressionReport4.InitializeSums(TheMdl, RegSaveForm)
+                If TheMdl.Rob.Active <> 0 Then Call RegressionReport4.RunRobustRegression(TheMdl, RegSaveForm)
                 Call RegressionCalculations.AccumulateSums(TheMdl, RegSaveForm)
                 If Len(TheMdl.FormError) > 0 Then GoTo ErrorExit
                 Call RegressionCalculations.ComputeCorrelations(TheMdl, RegSaveForm)
