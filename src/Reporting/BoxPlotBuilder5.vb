@@ -10,61 +10,104 @@ Namespace Reporting
 	Friend NotInheritable Class BoxPlotBuilder5
 		Dim plotCount As Integer
 		Dim plotNames As String()
+		Dim formType As ZENDEZO.Enums._FormType
+		Dim panelObjs As Reporting2.PanelObjType()
+		Dim panel As ZENDEZO.PanelFrm
+
+		Friend Sub InitializeForm(ByVal formType As ZENDEZO.Enums._FormType, ByRef procId As Integer, ByRef panelObjs As Reporting2.PanelObjType(), ByRef panel As ZENDEZO.PanelFrm)
+			Me.formType = formType
+			Me.panelObjs = panelObjs
+			Me.panel = panel
+			RunPlotSteps(AddressOf DrawPlot)
+		End Sub
 
 		''' <summary>
-		''' Runtime errors show the error message; a panel that names no variables, more than one
-		''' grouping variable, or a grouping variable beside several variables stops with a message,
-		''' as PlotDataBuilder stops.
+		''' A panel that names no variables, more than one grouping variable, or a grouping variable
+		''' beside several variables stops with a message, as PlotDataBuilder stops.
 		''' </summary>
-		Friend Sub InitializeForm(ByVal formType As ZENDEZO.Enums._FormType, ByRef procId As Integer, ByRef panelObjs As Reporting2.PanelObjType(), ByRef panel As ZENDEZO.PanelFrm)
+		Private Sub DrawPlot()
 			Dim plotIn As LegendDrawing.BoxPlotInStructure
 			Dim yFactors As Factors.FactorType() = Nothing
 			Dim group1 As Factors.FactorType() = Nothing
 			Dim group2 As Factors.FactorType() = Nothing
 			Dim labelVar As Factors.FactorType() = Nothing
 			Dim numY, numG1, numG2, numLabel, varLabelMode, valueLabelMode As Integer
-			Dim errorMessage As String = ""
 
-			Cursor.Current = Cursors.WaitCursor
-			GlobalSettings.UpdateErrorCode = 0
-			On Error GoTo L1
 			ListSamples.LoadDefaultSizes(varLabelMode, valueLabelMode)
 			ProcDataHelpers.InitializeFactors(panelObjs(1).V(0), 0, 0, numY, yFactors)
 			If numY < 1 Then
-				errorMessage = StringTable.ReadString(937102)
-				GoTo L2
+				SeriesModule.ShowFatalMessage(StringTable.ReadString(937102))
+				Return
 			End If
 			ProcDataHelpers.InitializeFactors(panelObjs(2).V(0), 0, 0, numG1, group1)
-			' Slot 3, the second grouping variable, is laid out only for the double variants, and
-			' slot 6, the label variable, only for the box and combo plots; elsewhere they are empty.
-			ProcDataHelpers.InitializeFactors(panelObjs(3).V(0), 0, 0, numG2, group2)
-			ProcDataHelpers.InitializeFactors(panelObjs(6).V(0), 0, 0, numLabel, labelVar)
+			' As in PlotButtonLayout.BuildPlotControls, slot 3, the second grouping variable, is laid
+			' out only for the double variants, and slot 6, the label variable, only for the box and
+			' combo plots.
+			Dim plotType As ZENDEZO.Enums._FormType = PlotFormType(formType)
+			Select Case plotType
+				Case ZENDEZO.Enums._FormType.BoxPlotFrm2, ZENDEZO.Enums._FormType.ComboFrm2
+					ProcDataHelpers.InitializeFactors(panelObjs(3).V(0), 0, 0, numG2, group2)
+					ProcDataHelpers.InitializeFactors(panelObjs(6).V(0), 0, 0, numLabel, labelVar)
+				Case ZENDEZO.Enums._FormType.BoxPlotFrm1, ZENDEZO.Enums._FormType.ComboFrm1
+					ProcDataHelpers.InitializeFactors(panelObjs(6).V(0), 0, 0, numLabel, labelVar)
+				Case ZENDEZO.Enums._FormType.DotPlotFrm2, ZENDEZO.Enums._FormType.PercentileFrm2, ZENDEZO.Enums._FormType.DensityPlotFrm2, ZENDEZO.Enums._FormType.ErrorBarFrm2, ZENDEZO.Enums._FormType.HistogramFrm2
+					ProcDataHelpers.InitializeFactors(panelObjs(3).V(0), 0, 0, numG2, group2)
+			End Select
 			If numG1 > 1 Or numG2 > 1 Then
-				errorMessage = StringTable.ReadString(937248)
-				GoTo L2
+				SeriesModule.ShowFatalMessage(StringTable.ReadString(937248))
+				Return
 			End If
 			If numG1 + numG2 > 0 And numY > 1 Then
-				errorMessage = StringTable.ReadString(937347)
-				GoTo L2
+				SeriesModule.ShowFatalMessage(StringTable.ReadString(937347))
+				Return
 			End If
 
 			LoadGroupedData(yFactors, numY, If(numG1 > 0, group1(1), Nothing), numG1, If(numG2 > 0, group2(1), Nothing), numG2, If(numLabel > 0, labelVar(1), Nothing), numLabel, varLabelMode, valueLabelMode, plotIn)
-			plotIn.SPL.Formtype = PlotFormType(formType)
+			plotIn.SPL.Formtype = plotType
 			plotIn.SPL.GraphicsInitType = 2
 			plotIn.SPL.EditInteractive = CInt(panelObjs(22).V(0))
 			plotIn.SPL.OutMsg = plotIn.SPL.Labels.LabelT
 			ChartHelpers.PollForCancel()
 			LegendDrawing.RunBoxPlot(panelObjs(21), plotIn, plotCount, plotNames, panel)
-L0:
+		End Sub
+
+		''' <summary>
+		''' Runs a plot procedure's steps under the wait cursor, as the procedures run theirs: a
+		''' runtime error shows the error message, and the cursor is restored at the end.
+		''' </summary>
+		Friend Shared Sub RunPlotSteps(ByVal steps As Action)
+			Cursor.Current = Cursors.WaitCursor
+			GlobalSettings.UpdateErrorCode = 0
+			Try
+				steps()
+			Catch
+				Cursor.Current = Cursors.Default
+				SeriesModule.ShowErrorMessage()
+			End Try
 			Cursor.Current = Cursors.Default
-			Exit Sub
-L1:
-			Cursor.Current = Cursors.Default
-			SeriesModule.ShowErrorMessage()
-			Resume L0
-L2:
-			Cursor.Current = Cursors.Default
-			SeriesModule.ShowFatalMessage(errorMessage)
+		End Sub
+
+		''' <summary>
+		''' Draws one plot of each variable in slot 1: draw receives the variable, its values on the
+		''' shown rows where it is present (1..n), n, its display name and the variable-label mode.
+		''' With no variable the run stops with PlotDataBuilder's message.
+		''' </summary>
+		Friend Shared Sub PlotEachVariable(ByVal panelObjs As Reporting2.PanelObjType(), ByVal draw As Action(Of Factors.FactorType, Double(), Integer, String, Integer))
+			Dim yFactors As Factors.FactorType() = Nothing
+			Dim values As Double() = Nothing
+			Dim numY, varLabelMode, valueLabelMode As Integer
+
+			ListSamples.LoadDefaultSizes(varLabelMode, valueLabelMode)
+			ProcDataHelpers.InitializeFactors(panelObjs(1).V(0), 0, 0, numY, yFactors)
+			If numY < 1 Then
+				SeriesModule.ShowFatalMessage(StringTable.ReadString(937102))
+				Return
+			End If
+			For k As Integer = 1 To numY
+				Dim count As Integer = ReadValues(yFactors(k), values)
+				draw(yFactors(k), values, count, ProcDataHelpers.GetVarDisplayName(yFactors(k), varLabelMode, 0), varLabelMode)
+				ChartHelpers.PollForCancel()
+			Next
 		End Sub
 
 		''' <summary>
@@ -88,10 +131,6 @@ L2:
 				Case ZENDEZO.Enums._FormType.ORTHOREG : Return ZENDEZO.Enums._FormType.HistogramFrm2
 				Case ZENDEZO.Enums._FormType.IntervalCensoredKMF : Return ZENDEZO.Enums._FormType.ComboFrm1
 				Case ZENDEZO.Enums._FormType.NHST : Return ZENDEZO.Enums._FormType.ComboFrm2
-				Case ZENDEZO.Enums._FormType.Linear_Regression_Plots : Return ZENDEZO.Enums._FormType.BarChartFrm1
-				Case ZENDEZO.Enums._FormType.Multiple_Regression_Plots : Return ZENDEZO.Enums._FormType.BarChartFrm2
-				Case ZENDEZO.Enums._FormType.PairedTTestEquivSup : Return ZENDEZO.Enums._FormType.BarChart3DFrm1
-				Case ZENDEZO.Enums._FormType.PairedTTestSup : Return ZENDEZO.Enums._FormType.BarChart3DFrm2
 			End Select
 			Return formType
 		End Function

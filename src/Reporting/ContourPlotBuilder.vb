@@ -10,22 +10,20 @@ Namespace Reporting
 		Dim plotCount As Integer
 		Dim plotNames As String()
 
+		Dim panelObjs As Reporting2.PanelObjType()
+		Dim panel As ZENDEZO.PanelFrm
+
 		Friend Sub BuildContourPlot(ByRef procId As Integer, ByRef panelObjs As Reporting2.PanelObjType(), ByRef panel As ZENDEZO.PanelFrm)
+			Me.panelObjs = panelObjs
+			Me.panel = panel
+			BoxPlotBuilder5.RunPlotSteps(AddressOf DrawContourPlot)
+		End Sub
+
+		Private Sub DrawContourPlot()
 			Dim labels As LegendStructures.LabelSubstitutesType
 			Dim x As Double() = Nothing, y As Double() = Nothing, z As Double() = Nothing
-
-			Cursor.Current = Cursors.WaitCursor
-			GlobalSettings.UpdateErrorCode = 0
-			On Error GoTo L1
 			Dim numRows As Integer = ReadXYZ(panelObjs, labels, x, y, z)
 			ContourRenderer.CreateContourPlot(ZENDEZO.Enums._ContourSubType.Plot, numRows, x, y, z, labels, plotCount, plotNames, 7, 6, panelObjs, panel)
-L0:
-			Cursor.Current = Cursors.Default
-			Exit Sub
-L1:
-			Cursor.Current = Cursors.Default
-			SeriesModule.ShowErrorMessage()
-			Resume L0
 		End Sub
 
 		''' <summary>

@@ -8,35 +8,17 @@ Namespace Reporting
 	Friend NotInheritable Class PlotPanelBuilder
 		Dim plotCount As Integer
 		Dim plotNames As String()
+		Dim panelObjs As Reporting2.PanelObjType()
+		Dim panel As ZENDEZO.PanelFrm
 
 		Friend Sub BuildPlotPanel(ByRef procId As Integer, ByRef panelObjs As Reporting2.PanelObjType(), ByRef panel As ZENDEZO.PanelFrm)
-			Dim yFactors As Factors.FactorType() = Nothing
-			Dim values As Double() = Nothing
-			Dim numY, numValues, varLabelMode, valueLabelMode, k As Integer
-			Dim xLabel As String
+			Me.panelObjs = panelObjs
+			Me.panel = panel
+			BoxPlotBuilder5.RunPlotSteps(Sub() BoxPlotBuilder5.PlotEachVariable(Me.panelObjs, AddressOf DrawHistogram))
+		End Sub
 
-			Cursor.Current = Cursors.WaitCursor
-			GlobalSettings.UpdateErrorCode = 0
-			On Error GoTo L1
-			ListSamples.LoadDefaultSizes(varLabelMode, valueLabelMode)
-			ProcDataHelpers.InitializeFactors(panelObjs(1).V(0), 0, 0, numY, yFactors)
-			If numY < 1 Then
-				SeriesModule.ShowFatalMessage(StringTable.ReadString(937102))
-				GoTo L0
-			End If
-			For k = 1 To numY
-				numValues = BoxPlotBuilder5.ReadValues(yFactors(k), values)
-				xLabel = ProcDataHelpers.GetVarDisplayName(yFactors(k), varLabelMode, 0)
-				PlotRenderer2.ShowHistogram("", panelObjs(10).V(0), CInt(panelObjs(7).V(0)), panelObjs(10).PlotSubType, plotCount, plotNames, numValues, values, StringTable.ReadString(943908) & xLabel, xLabel, panel, yFactors(k).Var.VarNo)
-				ChartHelpers.PollForCancel()
-			Next
-L0:
-			Cursor.Current = Cursors.Default
-			Exit Sub
-L1:
-			Cursor.Current = Cursors.Default
-			SeriesModule.ShowErrorMessage()
-			Resume L0
+		Private Sub DrawHistogram(ByVal factor As Factors.FactorType, ByVal values As Double(), ByVal count As Integer, ByVal xLabel As String, ByVal varLabelMode As Integer)
+			PlotRenderer2.ShowHistogram("", panelObjs(10).V(0), CInt(panelObjs(7).V(0)), panelObjs(10).PlotSubType, plotCount, plotNames, count, values, StringTable.ReadString(943908) & xLabel, xLabel, panel, factor.Var.VarNo)
 		End Sub
 	End Class
 End Namespace

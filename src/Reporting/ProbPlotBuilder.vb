@@ -9,44 +9,28 @@ Namespace Reporting
 	Friend NotInheritable Class ProbPlotBuilder
 		Dim plotCount As Integer
 		Dim plotNames As String()
+		Dim procId As Integer
+		Dim panelObjs As Reporting2.PanelObjType()
+		Dim panel As ZENDEZO.PanelFrm
 
 		Friend Sub BuildProbPlot(ByRef procId As Integer, ByRef panelObjs As Reporting2.PanelObjType(), ByRef panel As ZENDEZO.PanelFrm)
-			Dim yFactors As Factors.FactorType() = Nothing
-			Dim values As Double() = Nothing
-			Dim numY, numValues, varLabelMode, valueLabelMode, k, command As Integer
-			Dim yLabel As String
+			Me.procId = procId
+			Me.panelObjs = panelObjs
+			Me.panel = panel
+			BoxPlotBuilder5.RunPlotSteps(Sub() BoxPlotBuilder5.PlotEachVariable(Me.panelObjs, AddressOf DrawProbPlots))
+		End Sub
 
-			Cursor.Current = Cursors.WaitCursor
-			GlobalSettings.UpdateErrorCode = 0
-			On Error GoTo L1
-			ListSamples.LoadDefaultSizes(varLabelMode, valueLabelMode)
-			ProcDataHelpers.InitializeFactors(panelObjs(1).V(0), 0, 0, numY, yFactors)
-			If numY < 1 Then
-				SeriesModule.ShowFatalMessage(StringTable.ReadString(937102))
-				GoTo L0
+		Private Sub DrawProbPlots(ByVal factor As Factors.FactorType, ByVal values As Double(), ByVal count As Integer, ByVal yLabel As String, ByVal varLabelMode As Integer)
+			If procId = 348 Then
+				' The commands of the all-distributions grid: check box, command, edit box.
+				For command As Integer = 22 To 43 Step 3
+					If CInt(panelObjs(command - 1).V(0)) <> 0 Then
+						PlotRenderer2.ShowProbPlot(panelObjs(command), panelObjs(command + 1), varLabelMode, plotCount, plotNames, count, values, yLabel, panel, 1, 0.0, factor.Var.VarNo)
+					End If
+				Next
+			Else
+				PlotRenderer2.ShowProbPlot(panelObjs(9), panelObjs(11), varLabelMode, plotCount, plotNames, count, values, yLabel, panel, 1, 0.0, factor.Var.VarNo)
 			End If
-			For k = 1 To numY
-				numValues = BoxPlotBuilder5.ReadValues(yFactors(k), values)
-				yLabel = ProcDataHelpers.GetVarDisplayName(yFactors(k), varLabelMode, 0)
-				If procId = 348 Then
-					' The commands of the all-distributions grid: check box, command, edit box.
-					For command = 22 To 43 Step 3
-						If CInt(panelObjs(command - 1).V(0)) <> 0 Then
-							PlotRenderer2.ShowProbPlot(panelObjs(command), panelObjs(command + 1), varLabelMode, plotCount, plotNames, numValues, values, yLabel, panel, 1, 0.0, yFactors(k).Var.VarNo)
-						End If
-					Next
-				Else
-					PlotRenderer2.ShowProbPlot(panelObjs(9), panelObjs(11), varLabelMode, plotCount, plotNames, numValues, values, yLabel, panel, 1, 0.0, yFactors(k).Var.VarNo)
-				End If
-				ChartHelpers.PollForCancel()
-			Next
-L0:
-			Cursor.Current = Cursors.Default
-			Exit Sub
-L1:
-			Cursor.Current = Cursors.Default
-			SeriesModule.ShowErrorMessage()
-			Resume L0
 		End Sub
 	End Class
 End Namespace

@@ -10,16 +10,22 @@ Namespace Reporting
 		Dim plotCount As Integer
 		Dim plotNames As String()
 
+		Dim panelObjs As Reporting2.PanelObjType()
+		Dim panel As ZENDEZO.PanelFrm
+
 		Friend Sub BuildPlotData(ByRef procId As Integer, ByRef panelObjs As Reporting2.PanelObjType(), ByRef panel As ZENDEZO.PanelFrm)
+			Me.panelObjs = panelObjs
+			Me.panel = panel
+			BoxPlotBuilder5.RunPlotSteps(AddressOf DrawSurfacePlot)
+		End Sub
+
+		Private Sub DrawSurfacePlot()
 			Dim labels As LegendStructures.LabelSubstitutesType
 			Dim spin As LegendStructures.SpInParmsType
 			Dim data As LegendStructures.PlotArrayType()
 			Dim x As Double() = Nothing, y As Double() = Nothing, z As Double() = Nothing
 			Dim i As Integer
 
-			Cursor.Current = Cursors.WaitCursor
-			GlobalSettings.UpdateErrorCode = 0
-			On Error GoTo L1
 			Dim numRows As Integer = ContourPlotBuilder.ReadXYZ(panelObjs, labels, x, y, z)
 			StyleMapper.AppendLine(panel.RichTextBox_Notes, StringTable.ReadString(566383))
 			If numRows > 0 Then
@@ -52,13 +58,6 @@ Namespace Reporting
 				End If
 				SurfacePlotBuilder.SaveSurfacePlotImage(spin.PlotSubType, spin, data, panelObjs(6).V(0))
 			End If
-L0:
-			Cursor.Current = Cursors.Default
-			Exit Sub
-L1:
-			Cursor.Current = Cursors.Default
-			SeriesModule.ShowErrorMessage()
-			Resume L0
 		End Sub
 	End Class
 End Namespace
