@@ -33,12 +33,8 @@ Namespace Reporting
 			Dim labelVar As Factors.FactorType() = Nothing
 			Dim numY, numG1, numG2, numLabel, varLabelMode, valueLabelMode As Integer
 
-			ListSamples.LoadDefaultSizes(varLabelMode, valueLabelMode)
-			ProcDataHelpers.InitializeFactors(panelObjs(1).V(0), 0, 0, numY, yFactors)
-			If numY < 1 Then
-				SeriesModule.ShowFatalMessage(StringTable.ReadString(937102))
-				Return
-			End If
+			numY = ReadVariables(panelObjs, yFactors, varLabelMode, valueLabelMode)
+			If numY < 1 Then Return
 			ProcDataHelpers.InitializeFactors(panelObjs(2).V(0), 0, 0, numG1, group1)
 			' As in PlotButtonLayout.BuildPlotControls, slot 3, the second grouping variable, is laid
 			' out only for the double variants, and slot 6, the label variable, only for the box and
@@ -88,21 +84,27 @@ Namespace Reporting
 		End Sub
 
 		''' <summary>
+		''' Reads the variables of slot 1 and the label modes; returns their number. With none it
+		''' shows PlotDataBuilder's message.
+		''' </summary>
+		Friend Shared Function ReadVariables(ByVal panelObjs As Reporting2.PanelObjType(), ByRef yFactors As Factors.FactorType(), ByRef varLabelMode As Integer, ByRef valueLabelMode As Integer) As Integer
+			Dim numY As Integer
+			ListSamples.LoadDefaultSizes(varLabelMode, valueLabelMode)
+			ProcDataHelpers.InitializeFactors(panelObjs(1).V(0), 0, 0, numY, yFactors)
+			If numY < 1 Then SeriesModule.ShowFatalMessage(StringTable.ReadString(937102))
+			Return numY
+		End Function
+
+		''' <summary>
 		''' Draws one plot of each variable in slot 1: draw receives the variable, its values on the
 		''' shown rows where it is present (1..n), n, its display name and the variable-label mode.
-		''' With no variable the run stops with PlotDataBuilder's message.
 		''' </summary>
 		Friend Shared Sub PlotEachVariable(ByVal panelObjs As Reporting2.PanelObjType(), ByVal draw As Action(Of Factors.FactorType, Double(), Integer, String, Integer))
 			Dim yFactors As Factors.FactorType() = Nothing
 			Dim values As Double() = Nothing
 			Dim numY, varLabelMode, valueLabelMode As Integer
 
-			ListSamples.LoadDefaultSizes(varLabelMode, valueLabelMode)
-			ProcDataHelpers.InitializeFactors(panelObjs(1).V(0), 0, 0, numY, yFactors)
-			If numY < 1 Then
-				SeriesModule.ShowFatalMessage(StringTable.ReadString(937102))
-				Return
-			End If
+			numY = ReadVariables(panelObjs, yFactors, varLabelMode, valueLabelMode)
 			For k As Integer = 1 To numY
 				Dim count As Integer = ReadValues(yFactors(k), values)
 				draw(yFactors(k), values, count, ProcDataHelpers.GetVarDisplayName(yFactors(k), varLabelMode, 0), varLabelMode)
