@@ -39,7 +39,7 @@ Namespace Reporting
 			' As in PlotButtonLayout.BuildPlotControls, slot 3, the second grouping variable, is laid
 			' out only for the double variants, and slot 6, the label variable, only for the box and
 			' combo plots.
-			Dim plotType As ZENDEZO.Enums._FormType = PlotFormType(formType)
+			Dim plotType As ZENDEZO.Enums._FormType = formType
 			Select Case plotType
 				Case ZENDEZO.Enums._FormType.BoxPlotFrm2, ZENDEZO.Enums._FormType.ComboFrm2
 					ProcDataHelpers.InitializeFactors(panelObjs(3).V(0), 0, 0, numG2, group2)
@@ -112,30 +112,6 @@ Namespace Reporting
 			Next
 		End Sub
 
-		''' <summary>
-		''' The procedure window names each plot kind by a form type of its own; this gives the plot
-		''' dialog's form type for it, one to one with the button each panel lays out (for example
-		''' 74 lays out ButtonBoxPlot1 and passes DescStatsMenu). Any other value is returned as it is.
-		''' </summary>
-		Friend Shared Function PlotFormType(ByVal formType As ZENDEZO.Enums._FormType) As ZENDEZO.Enums._FormType
-			Select Case formType
-				Case ZENDEZO.Enums._FormType.DescStatsMenu : Return ZENDEZO.Enums._FormType.BoxPlotFrm1
-				Case ZENDEZO.Enums._FormType.NeuralNetworks : Return ZENDEZO.Enums._FormType.BoxPlotFrm2
-				Case ZENDEZO.Enums._FormType.DescProportion : Return ZENDEZO.Enums._FormType.DotPlotFrm1
-				Case ZENDEZO.Enums._FormType.CaseControlCohort : Return ZENDEZO.Enums._FormType.DotPlotFrm2
-				Case ZENDEZO.Enums._FormType.DescRate : Return ZENDEZO.Enums._FormType.PercentileFrm1
-				Case ZENDEZO.Enums._FormType.MetaAnalysis : Return ZENDEZO.Enums._FormType.PercentileFrm2
-				Case ZENDEZO.Enums._FormType.DescCorrelation : Return ZENDEZO.Enums._FormType.DensityPlotFrm1
-				Case ZENDEZO.Enums._FormType.MultinomialRegress : Return ZENDEZO.Enums._FormType.DensityPlotFrm2
-				Case ZENDEZO.Enums._FormType.MultipleRSig : Return ZENDEZO.Enums._FormType.ErrorBarFrm1
-				Case ZENDEZO.Enums._FormType.BetaReg : Return ZENDEZO.Enums._FormType.ErrorBarFrm2
-				Case ZENDEZO.Enums._FormType.DescRelativeRisk : Return ZENDEZO.Enums._FormType.HistogramFrm1
-				Case ZENDEZO.Enums._FormType.ORTHOREG : Return ZENDEZO.Enums._FormType.HistogramFrm2
-				Case ZENDEZO.Enums._FormType.IntervalCensoredKMF : Return ZENDEZO.Enums._FormType.ComboFrm1
-				Case ZENDEZO.Enums._FormType.NHST : Return ZENDEZO.Enums._FormType.ComboFrm2
-			End Select
-			Return formType
-		End Function
 
 		''' <summary>
 		''' Fills plotIn with one point per shown row and variable: the value in Y (and X), the
