@@ -27,7 +27,7 @@ Partial Friend NotInheritable Class BarChartReport
             _parameters.SubgroupSize = 0
             For _currentRow = _parameters.First To _parameters.Last
                 If FilterEvaluator.CanShowRow(_currentRow, True) Then
-                    _isLabelVisible = ChkRowData(_currentRow)
+                    _isLabelVisible = CellClassifier.IsRowIncluded(_currentRow)
                     If _isLabelVisible Then
                         If _isFirstValue = True Then
                             ' Counters start at 1 even if this label is blank. The flag then stays
@@ -65,7 +65,7 @@ Partial Friend NotInheritable Class BarChartReport
             CurrentSize = 0 : _maxGroupCount = 1
             For _currentRow = _parameters.First To _parameters.Last
                 If FilterEvaluator.CanShowRow(_currentRow, True) Then
-                    _isLabelVisible = ChkRowData(_currentRow)
+                    _isLabelVisible = CellClassifier.IsRowIncluded(_currentRow)
                     If _isLabelVisible Then
                         CurrentSize = CurrentSize + 1
                         ' With SubgroupSize 4 and 10 visible rows, CurrentSize runs 1-4, 1-4, 1-2,
@@ -117,7 +117,7 @@ Partial Friend NotInheritable Class BarChartReport
         If _parameters.SubgroupType = 0 Then
             For _currentRow = _parameters.First To _parameters.Last
                 If FilterEvaluator.CanShowRow(_currentRow, True) Then
-                    _isLabelVisible = ChkRowData(_currentRow)
+                    _isLabelVisible = CellClassifier.IsRowIncluded(_currentRow)
                     If _isLabelVisible Then
                         If _isFirstValue = True Then
                             rLevel.Row = _currentRow : rResp.Row = _currentRow
@@ -195,7 +195,7 @@ Partial Friend NotInheritable Class BarChartReport
             CurRow = 1 : Krow = 0 'CurRow is the row number
             For _currentRow = _parameters.First To _parameters.Last
                 If FilterEvaluator.CanShowRow(_currentRow, True) Then
-                    _isLabelVisible = ChkRowData(_currentRow)
+                    _isLabelVisible = CellClassifier.IsRowIncluded(_currentRow)
                     If _isLabelVisible Then
                         Krow = Krow + 1
                         ' Labels for the first grid row come from the first visible row.
