@@ -16,7 +16,7 @@ Partial Friend NotInheritable Class BoxPlotReport
             ConfidenceLabel = StringTable.ReadString(918874) + Alpha.ToString() + StringTable.ReadString(244240)
             AlphaLabel = StringTable.ReadString(1206740) + Alpha.ToString() + StringTable.ReadString(37224)
             If ShowOmnibus Then
-                ReportOneColumn(15)
+                Power_Ttest2Means_PageTitle(15)
                 AutoReportModule.SetReportTitleOnly(StringTable.ReadString(203830), 0, ReportWriter)
                 AutoReportModule.Invoke("", 0, "", 0, "", 0, StringTable.ReadString(1209332), 0, StringTable.ReadString(130270), 0, "", 0, ReportTitle & StringTable.ReadString(29421), 0, _
                 ReportTitle & StringTable.ReadString(29421), 0, ReportWriter)
@@ -49,7 +49,7 @@ Partial Friend NotInheritable Class BoxPlotReport
                 AutoReportModule.ApplyKeepTogetherLayout(ReportWriter, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1, 0.25, _
                 0.5, 1, 0.5, 0.5, 0.5, 0.5, 0.25, 0.25, _
                 0.25, 0.5, 0.5)
-                ReportOneColumn(8)
+                Power_Ttest2Means_PageTitle(8)
                 AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1399416), 0, ReportWriter)
                 AutoReportModule.Invoke("", 0, "", 0, "", 0, "", 0, "", 0, ReportTitle & StringTable.ReadString(29421), 0, ReportTitle & StringTable.ReadString(29421), 0, ReportWriter)
                 AutoReportModule.Invoke(StringTable.ReadString(423052), 0, "", 0, StringTable.ReadString(207229), 0, StringTable.ReadString(130270), 0, "", 0, StringTable.ReadString(1209351), 0, StringTable.ReadString(1209364), 0, ReportWriter)
@@ -100,7 +100,7 @@ Partial Friend NotInheritable Class BoxPlotReport
             End If
 
             If ShowEqualVar Then
-                ReportOneColumn(10)
+                Power_Ttest2Means_PageTitle(10)
                 TestCode1 = 63
                 TestCode2 = 73
                 Power_Ttest2Means_ReportText()
@@ -144,7 +144,7 @@ Partial Friend NotInheritable Class BoxPlotReport
             End If
 
             If ShowUnequal Then
-                ReportOneColumn(10)
+                Power_Ttest2Means_PageTitle(10)
                 TestCode1 = 64
                 TestCode2 = 23
                 Power_Ttest2Means_ReportText()
@@ -176,7 +176,7 @@ Partial Friend NotInheritable Class BoxPlotReport
                 ' The three option flags are used as numbers here and in the two checks below. If
                 ' they are Boolean, Visual Basic converts True to -1, so setting ShowTies changes
                 ' the argument by -2 and each of the other two by -1.
-                ReportOneColumn(18 + 2 * ShowTies + ShowZ + ShowCC)
+                Power_Ttest2Means_PageTitle(18 + 2 * ShowTies + ShowZ + ShowCC)
                 AutoReportModule.SetReportTitleOnly(StringTable.ReadString(998813), 0, ReportWriter)
                 Select Case ReportMode
                     Case 1
@@ -355,7 +355,7 @@ Partial Friend NotInheritable Class BoxPlotReport
                 ' FTestAlpha. All normality and variance decisions in this block are made at
                 ' FTestAlpha, not Alpha.
                 FormattedStatistic = StringTable.ReadString(918874) & ListSamples.FormatNumberValue(FTestAlpha, StringTable.ReadString(293613)) & StringTable.ReadString(244240)
-                ReportOneColumn(10)
+                Power_Ttest2Means_PageTitle(10)
                 AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1398791) & Header2, 0, ReportWriter)
                 AutoReportModule.Invoke("", 0, "", 0, "", 0, StringTable.ReadString(1002424), 0, ReportWriter)
                 AutoReportModule.Invoke("", 0, "", 0, "", 0, StringTable.ReadString(772886), 0, ReportWriter)
@@ -381,7 +381,7 @@ Partial Friend NotInheritable Class BoxPlotReport
                 0.25, 0.5, 0.5)
                 ' This repeats the group 1 table for group 2 (Header3), using Stat2/Prob2 and
                 ' NormTest2. The row labels and layout stay the same so the two tables line up.
-                ReportOneColumn(10)
+                Power_Ttest2Means_PageTitle(10)
                 AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1398791) & Header3, 0, ReportWriter)
                 AutoReportModule.Invoke("", 0, "", 0, "", 0, StringTable.ReadString(1002424), 0, ReportWriter)
                 AutoReportModule.Invoke("", 0, "", 0, "", 0, StringTable.ReadString(772886), 0, ReportWriter)
@@ -400,7 +400,7 @@ Partial Friend NotInheritable Class BoxPlotReport
                 0.25, 0.5, 0.5)
                 ' The variance-equality table has two rows, one from TTestResult and one from
                 ' EqualVarianceResult, both judged at FTestAlpha.
-                ReportOneColumn(8)
+                Power_Ttest2Means_PageTitle(8)
                 AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1400005), 0, ReportWriter)
                 AutoReportModule.Invoke("", 0, "", 0, "", 0, StringTable.ReadString(1002424), 0, ReportWriter)
                 AutoReportModule.Invoke("", 0, "", 0, "", 0, StringTable.ReadString(917938), 0, ReportWriter)

@@ -11,11 +11,11 @@ Partial Friend NotInheritable Class SummaryReport
             Case Analysis2.Method.Basic
                 Select Case tier
                     Case Analysis2.Tier.Primary
-                        title = StringTable.ReadString(1369626) + _summaryStats.ResponseLabel
+                        title = StringTable.ReadString(1369626) + _summaryStats.LabelPrimary
                     Case Analysis2.Tier.Secondary
-                        title = StringTable.ReadString(1369705) + _summaryStats.ResponseLabel
+                        title = StringTable.ReadString(1369705) + _summaryStats.LabelPrimary
                     Case Analysis2.Tier.Tertiary
-                        title = StringTable.ReadString(1369705) + _summaryStats.ResponseLabel + StringTable.ReadString(1369798)
+                        title = StringTable.ReadString(1369705) + _summaryStats.LabelPrimary + StringTable.ReadString(1369798)
                     Case Analysis2.Tier.Quaternary
                         title = StringTable.ReadString(1369853)
                     Case Analysis2.Tier.Quinary
