@@ -60,7 +60,7 @@ Partial Friend NotInheritable Class AreaCalculator
 		' qualifies it is never built.
 		Repeat = 0
 		
-		For Page = 1 To PrimaryCell.Rows
+		For Page = 1 To PrimaryCell.LikelihoodCounts.Total
 			' Waiting
 			If (Page Mod 50) = 0 Then Call ChartHelpers.PollForCancel()
 			' Capacity is reused here as the observation index. Zero or less skips the record.

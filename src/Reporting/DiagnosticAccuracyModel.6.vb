@@ -40,7 +40,7 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
         ExposureCount = PrimaryCurve.ReportType
         AnyMismatch = False
         AnyExcluded = False
-        For GridRowTwelve = 1 To PrimaryCurve.Rows
+        For GridRowTwelve = 1 To PrimaryCurve.LikelihoodCounts.Total
             ' Polls for cancellation every 50 rows rather than on each row.
             If GridRowTwelve Mod 50 = 0 Then
                 ChartHelpers.PollForCancel()
