@@ -177,7 +177,7 @@ Msg_Exit:
     End Sub
 
     ''' <summary>
-    ''' Writes one section: a title, a header row, one line per row of cells (3 to 5 cells each),
+    ''' Writes one section: a title, a header row, one line per row of cells (2 to 5 cells each),
     ''' then, when totalId is not 0, the total line under it and, when status is given, the
     ''' solver's status below the table.
     ''' </summary>
@@ -204,6 +204,12 @@ Msg_Exit:
 
     Private Shared Sub WriteCells(ByRef ChartOptions As Reporting2.HeType, ByVal c() As Object, ByVal heading As Boolean)
         Select Case c.Length
+            Case 2
+                If heading Then
+                    AutoReportModule.Invoke(c(0), 0, c(1), 0, ChartOptions)
+                Else
+                    AutoReportModule.AppendValues(c(0), 0, c(1), 0, ChartOptions, "", 0)
+                End If
             Case 3
                 If heading Then
                     AutoReportModule.Invoke(c(0), 0, c(1), 0, c(2), 0, ChartOptions)
