@@ -7,32 +7,16 @@ Namespace ZENDEZO
 ''' carries some, option 5 the arcs as read.
 ''' </summary>
 Public NotInheritable Class MaxFlowCode
-
-    Dim ChartOptions As Reporting2.HeType
-    Dim Rulers(9) As Reporting2.RulerType
+    Inherits NetworkProcedure
 
     Friend Sub RunMaxFlow(ByRef Param As Integer, ByRef P() As Reporting2.PanelObjType, ByRef Main As PanelFrm)
-        Dim Panel() As Reporting2.PanelObjType = P
-        Dim Page As PanelFrm = Main
-        AutoReportModule.InitRuler(ChartOptions.TitleRuler)
-        NetworkTables.RunProcedure(Function() FindFlow(Panel, Page))
+        Run(P, Main, {1}, {11, 12})
     End Sub
 
-    Private Function FindFlow(ByVal P() As Reporting2.PanelObjType, ByVal Main As PanelFrm) As String
-        Dim Arcs As NetworkTables.NetworkTable
-        Dim Ends(,) As Integer
-        Dim FormatString As String = StringTable.ReadString(2885)
-
-        If Not NetworkTables.ReadTable(P, {2, 3}, {1}, 1, Main, Arcs) OrElse Arcs.Count <= 0 Then
-            Return StringTable.ReadString(871588)
-        End If
-        ' The source and sink are numbered first, so they have a number even when no arc names
-        ' them.
-        Dim Nodes As New List(Of String) From {Trim(CStr(P(11).V(0)))}
-        If Not Nodes.Contains(Trim(CStr(P(12).V(0)))) Then Nodes.Add(Trim(CStr(P(12).V(0))))
-        Dim NumNodes As Integer = NetworkTables.NumberNodes(Arcs, {1, 2}, Nodes, Ends)
+    Protected Overrides Function Solve() As String
         Dim Source As Integer = 0
-        Dim Sink As Integer = Nodes.IndexOf(Trim(CStr(P(12).V(0))))
+        Dim Sink As Integer = Nodes.IndexOf(NamedNode(12))
+        Dim NumNodes As Integer = Nodes.Count
 
         ' Arc a is residual edge 2a - 2 (forward, its capacity left) and edge 2a - 1 (backward, its
         ' flow so far).
@@ -91,12 +75,11 @@ Public NotInheritable Class MaxFlowCode
         Dim Flows As New List(Of Object())
         For a = 1 To Arcs.Count
             If Residual(2 * a - 1) > 0 Then
-                Flows.Add(NetworkTables.RowLine(Arcs, a, 2, FormatString, Arcs.Values(a, 1), Residual(2 * a - 1)))
+                Flows.Add(RowLine(Arcs, a, 2, Arcs.Values(a, 1), Residual(2 * a - 1)))
             End If
         Next a
 
-        NetworkTables.WriteReport(ChartOptions, Rulers(1), P, Main, 747655, 748389, {Arcs.Names(1), Arcs.Names(2), Arcs.Names(3), ""}, Flows, 936752, Total, Nothing,
-                                  747612, FormatString, {Arcs}, {2}, {1})
+        WriteReport(747655, 748389, 4, Flows, 936752, Total, Nothing, 747612, {Arcs}, {2}, {1})
         Return Nothing
     End Function
 

@@ -11,34 +11,27 @@ Namespace ZENDEZO
 ''' option 5 the arcs and nodes as read.
 ''' </summary>
 Public NotInheritable Class MinCostFlowCode
+    Inherits NetworkProcedure
 
-    Dim ChartOptions As Reporting2.HeType
-    Dim Rulers(9) As Reporting2.RulerType
+    ''' <summary>False where the panel has no capacity slots (the transshipment procedure).</summary>
+    Dim Bounded As Boolean = True
 
     Friend Sub RunFlowAnalysis(ByRef Param As Integer, ByRef P() As Reporting2.PanelObjType, ByRef Main As PanelFrm)
-        RunNetwork(P, Main, True)
+        Run(P, Main, {1, 11, 12}, {})
     End Sub
 
-    ''' <summary>The whole procedure; bounded is False where the panel has no capacity slots.</summary>
-    Friend Sub RunNetwork(ByVal P() As Reporting2.PanelObjType, ByVal Main As PanelFrm, ByVal bounded As Boolean)
-        AutoReportModule.InitRuler(ChartOptions.TitleRuler)
-        NetworkTables.RunProcedure(Function() SolveFlow(P, Main, bounded))
+    ''' <summary>The transshipment procedure: the same program with every arc unbounded.</summary>
+    Friend Sub RunUnbounded(ByVal P() As Reporting2.PanelObjType, ByVal Main As PanelFrm)
+        Bounded = False
+        Run(P, Main, {1}, {})
     End Sub
 
-    Private Function SolveFlow(ByVal P() As Reporting2.PanelObjType, ByVal Main As PanelFrm, ByVal bounded As Boolean) As String
-        Dim Arcs, Supplies As NetworkTables.NetworkTable
-        Dim Nodes As List(Of String) = Nothing
-        Dim Ends(,) As Integer
+    Protected Overrides Function Solve() As String
+        Dim Supplies As NetworkTable
         Dim NodeOf(,) As Integer
-        Dim FormatString As String = StringTable.ReadString(2885)
-        Dim ValueSlots() As Integer = If(bounded, {1, 11, 12}, {1})
-
-        If Not NetworkTables.ReadTable(P, {2, 3}, ValueSlots, 1, Main, Arcs) OrElse Arcs.Count <= 0 OrElse
-           Not NetworkTables.ReadTable(P, {15}, {16}, 1, Main, Supplies) Then
-            Return StringTable.ReadString(871588)
-        End If
-        NetworkTables.NumberNodes(Supplies, {1}, Nodes, NodeOf)
-        Dim NumNodes As Integer = NetworkTables.NumberNodes(Arcs, {1, 2}, Nodes, Ends)
+        If Not ReadTable({15}, {16}, 1, Supplies) Then Return StringTable.ReadString(871588)
+        NumberNodes(Supplies, {1}, NodeOf)
+        Dim NumNodes As Integer = Nodes.Count
         Dim Supply(NumNodes - 1) As Double
         Dim TotalSupply As Double = 0
         Dim n, a As Integer
@@ -58,7 +51,7 @@ Public NotInheritable Class MinCostFlowCode
         For a = 1 To Arcs.Count
             Dim Least As Double = 0
             Dim Most As Double = Double.PositiveInfinity
-            If bounded Then
+            If Bounded Then
                 If Arcs.Values(a, 2) <> -1.7E+308 Then Most = Arcs.Values(a, 2)
                 If Arcs.Values(a, 3) <> -1.7E+308 Then Least = Arcs.Values(a, 3)
             End If
@@ -87,12 +80,12 @@ Public NotInheritable Class MinCostFlowCode
         Dim Flows As New List(Of Object())
         For a = 1 To Arcs.Count
             If Flow(a - 1) > 0 Then
-                Flows.Add(NetworkTables.RowLine(Arcs, a, 2, FormatString, Arcs.Values(a, 1), Flow(a - 1)))
+                Flows.Add(RowLine(Arcs, a, 2, Arcs.Values(a, 1), Flow(a - 1)))
             End If
         Next a
 
-        NetworkTables.WriteReport(ChartOptions, Rulers(1), P, Main, 748432, 748777, {Arcs.Names(1), Arcs.Names(2), Arcs.Names(3), ""}, Flows, If(ObjType = 1, 936752, 936707), Total, NetworkTables.StatusText(Status),
-                                  748810, FormatString, {Arcs, Supplies}, {2, 1}, {ValueSlots.Length, 1})
+        WriteReport(748432, 748777, 4, Flows, If(ObjType = 1, 936752, 936707), Total, StatusText(Status),
+                    748810, {Arcs, Supplies}, {2, 1}, {If(Bounded, 3, 1), 1})
         Return Nothing
     End Function
 

@@ -6,28 +6,13 @@ Namespace ZENDEZO
 ''' the branches as read.
 ''' </summary>
 Public NotInheritable Class MinSpanTreeCode
-
-    Dim ChartOptions As Reporting2.HeType
-    Dim Rulers(9) As Reporting2.RulerType
+    Inherits NetworkProcedure
 
     Friend Sub BuildReport(ByRef Param As Integer, ByRef P() As Reporting2.PanelObjType, ByRef Main As PanelFrm)
-        Dim Panel() As Reporting2.PanelObjType = P
-        Dim Page As PanelFrm = Main
-        AutoReportModule.InitRuler(ChartOptions.TitleRuler)
-        NetworkTables.RunProcedure(Function() FindTree(Panel, Page))
+        Run(P, Main, {1}, {})
     End Sub
 
-    Private Function FindTree(ByVal P() As Reporting2.PanelObjType, ByVal Main As PanelFrm) As String
-        Dim Arcs As NetworkTables.NetworkTable
-        Dim Nodes As List(Of String) = Nothing
-        Dim Ends(,) As Integer
-        Dim FormatString As String = StringTable.ReadString(2885)
-
-        If Not NetworkTables.ReadTable(P, {2, 3}, {1}, 1, Main, Arcs) OrElse Arcs.Count <= 0 Then
-            Return StringTable.ReadString(871588)
-        End If
-        Dim NumNodes As Integer = NetworkTables.NumberNodes(Arcs, {1, 2}, Nodes, Ends)
-
+    Protected Overrides Function Solve() As String
         ' Kruskal: take the branches from the shortest up, keeping each one that joins two pieces
         ' not yet joined.
         Dim Order(Arcs.Count - 1) As Integer
@@ -38,8 +23,8 @@ Public NotInheritable Class MinSpanTreeCode
             Lengths(a - 1) = Arcs.Values(a, 1)
         Next a
         Array.Sort(Lengths, Order)
-        Dim Piece(NumNodes - 1) As Integer
-        For a = 0 To NumNodes - 1
+        Dim Piece(Nodes.Count - 1) As Integer
+        For a = 0 To Nodes.Count - 1
             Piece(a) = a
         Next a
         Dim Tree As New List(Of Object())
@@ -50,12 +35,11 @@ Public NotInheritable Class MinSpanTreeCode
             If p1 <> p2 Then
                 Piece(p1) = p2
                 Total += Arcs.Values(a, 1)
-                Tree.Add(NetworkTables.RowLine(Arcs, a, 2, FormatString, Arcs.Values(a, 1)))
+                Tree.Add(RowLine(Arcs, a, 2, Arcs.Values(a, 1)))
             End If
         Next a
 
-        NetworkTables.WriteReport(ChartOptions, Rulers(1), P, Main, 747378, 747512, {Arcs.Names(1), Arcs.Names(2), Arcs.Names(3)}, Tree, 936707, Total, Nothing,
-                                  747612, FormatString, {Arcs}, {2}, {1})
+        WriteReport(747378, 747512, 3, Tree, 936707, Total, Nothing, 747612, {Arcs}, {2}, {1})
         Return Nothing
     End Function
 

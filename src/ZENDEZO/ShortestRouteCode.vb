@@ -6,45 +6,28 @@ Namespace ZENDEZO
 ''' to-node. Panel option 6 writes the route, option 5 the arcs as read.
 ''' </summary>
 Public NotInheritable Class ShortestRouteCode
-
-    Dim ChartOptions As Reporting2.HeType
-    Dim Rulers(9) As Reporting2.RulerType
+    Inherits NetworkProcedure
 
     Friend Sub SolveRoute(ByRef Param As Integer, ByRef P() As Reporting2.PanelObjType, ByRef Main As PanelFrm)
-        Dim Panel() As Reporting2.PanelObjType = P
-        Dim Page As PanelFrm = Main
-        AutoReportModule.InitRuler(ChartOptions.TitleRuler)
-        NetworkTables.RunProcedure(Function() FindRoute(Panel, Page))
+        Run(P, Main, {1}, {11, 12})
     End Sub
 
-    Private Function FindRoute(ByVal P() As Reporting2.PanelObjType, ByVal Main As PanelFrm) As String
-        Dim Arcs As NetworkTables.NetworkTable
-        Dim Ends(,) As Integer
-        Dim FormatString As String = StringTable.ReadString(2885)
-
-        If Not NetworkTables.ReadTable(P, {2, 3}, {1}, 1, Main, Arcs) OrElse Arcs.Count <= 0 Then
-            Return StringTable.ReadString(871588)
-        End If
-        ' The start and end nodes are numbered first, so they have a number even when no arc
-        ' names them.
-        Dim Nodes As New List(Of String) From {Trim(CStr(P(11).V(0)))}
-        If Not Nodes.Contains(Trim(CStr(P(12).V(0)))) Then Nodes.Add(Trim(CStr(P(12).V(0))))
-        Dim NumNodes As Integer = NetworkTables.NumberNodes(Arcs, {1, 2}, Nodes, Ends)
+    Protected Overrides Function Solve() As String
         Dim StartNode As Integer = 0
-        Dim EndNode As Integer = Nodes.IndexOf(Trim(CStr(P(12).V(0))))
+        Dim EndNode As Integer = Nodes.IndexOf(NamedNode(12))
 
         ' Dijkstra: settle the nearest unsettled node, then shorten the routes leaving it.
-        Dim Dist(NumNodes - 1) As Double
-        Dim ViaArc(NumNodes - 1) As Integer
-        Dim Settled(NumNodes - 1) As Boolean
+        Dim Dist(Nodes.Count - 1) As Double
+        Dim ViaArc(Nodes.Count - 1) As Integer
+        Dim Settled(Nodes.Count - 1) As Boolean
         Dim n, a As Integer
-        For n = 0 To NumNodes - 1
+        For n = 0 To Nodes.Count - 1
             Dist(n) = Double.PositiveInfinity
         Next n
         Dist(StartNode) = 0
         Do
             Dim u As Integer = -1
-            For n = 0 To NumNodes - 1
+            For n = 0 To Nodes.Count - 1
                 If Not Settled(n) AndAlso Not Double.IsInfinity(Dist(n)) AndAlso (u < 0 OrElse Dist(n) < Dist(u)) Then u = n
             Next n
             If u < 0 Then Exit Do
@@ -66,13 +49,12 @@ Public NotInheritable Class ShortestRouteCode
             n = EndNode
             Do While n <> StartNode
                 a = ViaArc(n)
-                Route.Insert(0, NetworkTables.RowLine(Arcs, a, 2, FormatString, Arcs.Values(a, 1)))
+                Route.Insert(0, RowLine(Arcs, a, 2, Arcs.Values(a, 1)))
                 n = Ends(a, 1)
             Loop
         End If
 
-        NetworkTables.WriteReport(ChartOptions, Rulers(1), P, Main, 747655, 748119, {Arcs.Names(1), Arcs.Names(2), Arcs.Names(3)}, Route, 936707, Total, Nothing,
-                                  747612, FormatString, {Arcs}, {2}, {1})
+        WriteReport(747655, 748119, 3, Route, 936707, Total, Nothing, 747612, {Arcs}, {2}, {1})
         Return Nothing
     End Function
 

@@ -7,7 +7,7 @@ Public NotInheritable Class TransshipmentCode
 
     Friend Sub RunReport(ByRef Param As Integer, ByRef P() As Reporting2.PanelObjType, ByRef Main As PanelFrm)
         Dim Flow As New MinCostFlowCode
-        Flow.RunNetwork(P, Main, False)
+        Flow.RunUnbounded(P, Main)
     End Sub
 
 End Class

@@ -1,36 +1,65 @@
 Namespace ZENDEZO
 ''' <summary>
-''' Steps the network procedures of the procedure window share (MinSpanTreeCode,
-''' ShortestRouteCode, MaxFlowCode, MinCostFlowCode, TransshipmentCode): reading a table of node
-''' names and numbers from the data window's rows, numbering the nodes, and writing the report
-''' the way TransAlgCode and AssignmentCode write theirs.
+''' What the network procedures of the procedure window share (MinSpanTreeCode,
+''' ShortestRouteCode, MaxFlowCode, MinCostFlowCode; TransshipmentCode runs MinCostFlowCode):
+''' reading the arcs of the network from the data window's rows (from-node in panel slot 2,
+''' to-node in slot 3, then their value columns), numbering the nodes, and writing the report the
+''' way TransAlgCode and AssignmentCode write theirs.
 ''' </summary>
-Friend NotInheritable Class NetworkTables
+Public MustInherit Class NetworkProcedure
 
     ''' <summary>
     ''' Rows read from the sheet. Keys(r, k) is the text of node column k, Values(r, k) the number in
-    ''' value column k (-1.7E+308 when an optional cell is missing). Names holds the column names,
-    ''' the node columns first, then the value columns; a column with no variable has no name.
+    ''' value column k (-1.7E+308 when an optional cell is missing). Names holds the column names
+    ''' from 1, the node columns first, then the value columns; a column with no variable has none.
     ''' </summary>
-    Friend Structure NetworkTable
+    Protected Structure NetworkTable
         Dim Count As Integer
         Dim Keys(,) As String
         Dim Values(,) As Double
         Dim Names() As String
     End Structure
 
+    Friend ChartOptions As Reporting2.HeType
+    Friend Rulers(9) As Reporting2.RulerType
+    Friend P() As Reporting2.PanelObjType
+    Protected Main As PanelFrm
+    Protected FormatString As String = StringTable.ReadString(2885)
+    ''' <summary>The arcs; Ends(a, 1) and Ends(a, 2) number the from-node and to-node of arc a.</summary>
+    Protected Arcs As NetworkTable
+    Protected Ends(,) As Integer
+    ''' <summary>The node names, numbered from 0.</summary>
+    Protected Nodes As List(Of String)
+
     ''' <summary>
-    ''' Runs one network procedure the way the sibling procedures run: wait cursor, then the
-    ''' procedure's steps, which return Nothing when the report is written or the message to show
-    ''' when the input does not do. A run-time error shows the error message.
+    ''' The procedure's own steps once the arcs are read: Nothing when the report is written, or
+    ''' the message to show when the input does not do.
     ''' </summary>
-    Friend Shared Sub RunProcedure(ByVal steps As Func(Of String))
+    Protected MustOverride Function Solve() As String
+
+    ''' <summary>
+    ''' Runs the procedure the way the sibling procedures run: reads the arcs with the given value
+    ''' slots (the first required), numbers the nodes named in namedSlots first (0, 1, ...) so they
+    ''' have a number even when no arc names them, then solves. A run-time error shows the error
+    ''' message.
+    ''' </summary>
+    Friend Sub Run(ByVal Panel() As Reporting2.PanelObjType, ByVal Page As PanelFrm, ByVal valueSlots() As Integer, ByVal namedSlots() As Integer)
         Dim Msg As String
+        P = Panel
+        Main = Page
+        AutoReportModule.InitRuler(ChartOptions.TitleRuler)
         Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
         GlobalSettings.UpdateErrorCode = 0
 
         On Error GoTo ErrorExit
-        Msg = steps()
+        Msg = StringTable.ReadString(871588)
+        If Not ReadTable({2, 3}, valueSlots, 1, Arcs) OrElse Arcs.Count <= 0 Then GoTo Msg_Exit
+        Nodes = New List(Of String)
+        For Each slot As Integer In namedSlots
+            If Not Nodes.Contains(NamedNode(slot)) Then Nodes.Add(NamedNode(slot))
+        Next
+        NumberNodes(Arcs, {1, 2}, Ends)
+        Msg = Solve()
         If Msg IsNot Nothing Then GoTo Msg_Exit
 
 Common_Exit:
@@ -48,12 +77,17 @@ Msg_Exit:
         SeriesModule.ShowFatalMessage(Msg)
     End Sub
 
+    ''' <summary>The node that the panel's slot names (its text, as node cells are read).</summary>
+    Protected Function NamedNode(ByVal slot As Integer) As String
+        Return Trim(CStr(P(slot).V(0)))
+    End Function
+
     ''' <summary>
     ''' Reads one row per sheet row that passes the filter and has every node cell and every
     ''' required value cell. The first requiredCount value slots must name a variable, the others
     ''' may be left empty. Returns False when a node slot or a required value slot names none.
     ''' </summary>
-    Friend Shared Function ReadTable(ByRef P() As Reporting2.PanelObjType, ByVal keySlots() As Integer, ByVal valueSlots() As Integer, ByVal requiredCount As Integer, ByRef Main As PanelFrm, ByRef table As NetworkTable) As Boolean
+    Protected Function ReadTable(ByVal keySlots() As Integer, ByVal valueSlots() As Integer, ByVal requiredCount As Integer, ByRef table As NetworkTable) As Boolean
         Dim numKeys As Integer = keySlots.Length
         Dim numCols As Integer = numKeys + valueSlots.Length
         Dim varNos(numCols) As Integer
@@ -124,13 +158,12 @@ Msg_Exit:
     End Function
 
     ''' <summary>
-    ''' Numbers the nodes named in the given key columns of table in order of first appearance,
-    ''' from 0, and gives each row's node number per column in index(r, k).
+    ''' Numbers the nodes named in the given key columns of table, adding those not yet in Nodes
+    ''' in order of first appearance, and gives each row's node number per column in index(r, k).
     ''' </summary>
-    Friend Shared Function NumberNodes(ByRef table As NetworkTable, ByVal keyCols() As Integer, ByRef nodes As List(Of String), ByRef index(,) As Integer) As Integer
+    Protected Sub NumberNodes(ByRef table As NetworkTable, ByVal keyCols() As Integer, ByRef index(,) As Integer)
         Dim lookup As New Dictionary(Of String, Integer)
-        If nodes Is Nothing Then nodes = New List(Of String)
-        For Each name As String In nodes
+        For Each name As String In Nodes
             lookup(name) = lookup.Count
         Next
         ReDim index(table.Count, keyCols.Length)
@@ -138,36 +171,37 @@ Msg_Exit:
             For k As Integer = 1 To keyCols.Length
                 Dim key As String = table.Keys(r, keyCols(k - 1))
                 If Not lookup.ContainsKey(key) Then
-                    lookup(key) = nodes.Count
-                    nodes.Add(key)
+                    lookup(key) = Nodes.Count
+                    Nodes.Add(key)
                 End If
                 index(r, k) = lookup(key)
             Next k
         Next r
-        Return nodes.Count
-    End Function
+    End Sub
 
     ''' <summary>
     ''' Writes the report as the sibling procedures do: panel option 6 writes the result lines
-    ''' with their total line (totalId) and, where given, the solver's status; option 5 writes the
-    ''' rows of each table as read (its numKeys node columns and first valueCols value columns).
+    ''' (from-node, to-node, the arc's first value, then resultCols - 3 computed values) with their
+    ''' total line (totalId) and, where given, the solver's status; option 5 writes the rows of each
+    ''' table as read (its numKeys node columns and first valueCols value columns).
     ''' </summary>
-    Friend Shared Sub WriteReport(ByRef ChartOptions As Reporting2.HeType, ByRef Ruler As Reporting2.RulerType, ByVal P() As Reporting2.PanelObjType, ByVal Main As PanelFrm, ByVal titleId As Integer,
-                           ByVal resultTitleId As Integer, ByVal resultHeaders() As String, ByVal result As List(Of Object()), ByVal totalId As Integer, ByVal total As Double, ByVal status As String,
-                           ByVal listTitleId As Integer, ByVal numberFormat As String, ByVal tables() As NetworkTable, ByVal numKeys() As Integer, ByVal valueCols() As Integer)
+    Protected Sub WriteReport(ByVal titleId As Integer, ByVal resultTitleId As Integer, ByVal resultCols As Integer, ByVal result As List(Of Object()), ByVal totalId As Integer, ByVal total As Double,
+                              ByVal status As String, ByVal listTitleId As Integer, ByVal tables() As NetworkTable, ByVal numKeys() As Integer, ByVal valueCols() As Integer)
         AutoReportModule.ResetDocumentState(ChartOptions)
-        AutoReportModule.SetTabs(Ruler, 7, 0.5, 2, 2.75, 3.75, 4.75, 5.75, 6.75, 0, 0, 0, 0, 0, 0, 0)
+        AutoReportModule.SetTabs(Rulers(1), 7, 0.5, 2, 2.75, 3.75, 4.75, 5.75, 6.75, 0, 0, 0, 0, 0, 0, 0)
         ChartOptions.Ptt.Title = StringTable.ReadString(titleId)
         StyleMapper.AppendLine(Main.RichTextBox_Notes, StringTable.ReadString(824048))
         GlobalSettings.CurrentSheetFormat.ActiveFlag = 0
         If P(6).V(0) <> 0 Then
-            WriteSection(ChartOptions, Main, StringTable.ReadString(resultTitleId), resultHeaders, result, totalId, total, numberFormat, status)
+            Dim resultHeaders() As String = Enumerable.Repeat("", resultCols).ToArray()
+            Array.Copy(Arcs.Names, 1, resultHeaders, 0, 3)
+            WriteSection(StringTable.ReadString(resultTitleId), resultHeaders, result, totalId, total, status)
         End If
         If P(5).V(0) <> 0 Then
             For t As Integer = 0 To tables.Length - 1
                 Dim headers(numKeys(t) + valueCols(t) - 1) As String
                 Array.Copy(tables(t).Names, 1, headers, 0, headers.Length)
-                WriteSection(ChartOptions, Main, StringTable.ReadString(listTitleId), headers, TableLines(tables(t), numKeys(t), valueCols(t), numberFormat), 0, 0, numberFormat)
+                WriteSection(StringTable.ReadString(listTitleId), headers, TableLines(tables(t), numKeys(t), valueCols(t)), 0, 0, Nothing)
             Next t
         End If
         Dim sections(1) As Reporting2.SectionListType
@@ -181,19 +215,19 @@ Msg_Exit:
     ''' then, when totalId is not 0, the total line under it and, when status is given, the
     ''' solver's status below the table.
     ''' </summary>
-    Private Shared Sub WriteSection(ByRef ChartOptions As Reporting2.HeType, ByRef Main As PanelFrm, ByVal title As String, ByVal headers() As String, ByVal rows As List(Of Object()), ByVal totalId As Integer, ByVal total As Double, ByVal numberFormat As String, Optional ByVal status As String = Nothing)
+    Private Sub WriteSection(ByVal title As String, ByVal headers() As String, ByVal rows As List(Of Object()), ByVal totalId As Integer, ByVal total As Double, ByVal status As String)
         StyleMapper.AppendLine(Main.RichTextBox_Notes, StringTable.ReadString(824048))
         AutoReportModule.SetReportTitleOnly(title, 0, ChartOptions)
-        WriteCells(ChartOptions, headers, True)
+        WriteCells(headers, True)
         For Each cells As Object() In rows
-            WriteCells(ChartOptions, cells, False)
+            WriteCells(cells, False)
         Next
         If totalId <> 0 Then
             AutoReportModule.AppendRow(ChartOptions)
             Dim totalLine(headers.Length - 1) As Object
             totalLine(0) = StringTable.ReadString(totalId)
-            totalLine(headers.Length - 1) = ListSamples.FormatNumberValue(total, numberFormat)
-            WriteCells(ChartOptions, totalLine, False)
+            totalLine(headers.Length - 1) = ListSamples.FormatNumberValue(total, FormatString)
+            WriteCells(totalLine, False)
         End If
         If status IsNot Nothing Then
             AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(936797) & status, 0, ChartOptions, 0)
@@ -202,7 +236,7 @@ Msg_Exit:
         AutoReportModule.ApplyKeepTogetherLayout(ChartOptions, MatrixPrintHelpers.Defaults.Center, True, "", "", AutoReportModule.BlockKind.Default2, Enums._Precision.Double, 1.0!, 0.25, 0.5, 1, 0.5, 0.5, 0.5, 0.5, 0.25, 0.25, 0.25, 0.5, 0.5)
     End Sub
 
-    Private Shared Sub WriteCells(ByRef ChartOptions As Reporting2.HeType, ByVal c() As Object, ByVal heading As Boolean)
+    Private Sub WriteCells(ByVal c() As Object, ByVal heading As Boolean)
         Select Case c.Length
             Case 2
                 If heading Then
@@ -235,32 +269,32 @@ Msg_Exit:
     ''' The rows of table as report lines: the node cells as read, then the first valueCols value
     ''' columns formatted (a missing optional value stays blank).
     ''' </summary>
-    Friend Shared Function TableLines(ByRef table As NetworkTable, ByVal numKeys As Integer, ByVal valueCols As Integer, ByVal numberFormat As String) As List(Of Object())
+    Private Function TableLines(ByRef table As NetworkTable, ByVal numKeys As Integer, ByVal valueCols As Integer) As List(Of Object())
         Dim lines As New List(Of Object())
         For r As Integer = 1 To table.Count
             Dim values(valueCols - 1) As Double
             For k As Integer = 1 To valueCols
                 values(k - 1) = table.Values(r, k)
             Next k
-            lines.Add(RowLine(table, r, numKeys, numberFormat, values))
+            lines.Add(RowLine(table, r, numKeys, values))
         Next r
         Return lines
     End Function
 
     ''' <summary>One report line: the first numKeys node cells of row r, then the values formatted.</summary>
-    Friend Shared Function RowLine(ByRef table As NetworkTable, ByVal r As Integer, ByVal numKeys As Integer, ByVal numberFormat As String, ByVal ParamArray values() As Double) As Object()
+    Protected Function RowLine(ByRef table As NetworkTable, ByVal r As Integer, ByVal numKeys As Integer, ByVal ParamArray values() As Double) As Object()
         Dim cells(numKeys + values.Length - 1) As Object
         For k As Integer = 1 To numKeys
             cells(k - 1) = table.Keys(r, k)
         Next k
         For k As Integer = 1 To values.Length
-            cells(numKeys + k - 1) = ListSamples.FormatNumberValue(values(k - 1), numberFormat)
+            cells(numKeys + k - 1) = ListSamples.FormatNumberValue(values(k - 1), FormatString)
         Next k
         Return cells
     End Function
 
     ''' <summary>The sibling procedures' text for a solver status.</summary>
-    Friend Shared Function StatusText(ByVal status As Integer) As String
+    Protected Shared Function StatusText(ByVal status As Integer) As String
         Select Case status
             Case 1, 3
                 Return StringTable.ReadString(936099)
