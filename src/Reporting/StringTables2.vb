@@ -1646,6 +1646,15 @@ Namespace Reporting
                     text(91) = StringTable.ReadString(205124)
                     text(92) = StringTable.ReadString(824083)
             End Select
+            ' The other report tables stand in modules of their own, each under ids no other table
+            ' uses, and each leaves text as it is for an id it does not hold.
+            StringTableLoader.LoadStringTable(tableId, text)
+            LocalizedStrings.LoadMessages(tableId, text)
+            LocalizedStrings.LoadStringTable(tableId, text)
+            StringTables.LoadStringTable(tableId, text)
+            ErrorTable.LoadErrorStrings(tableId, text)
+            MessageTables.LoadMessages(tableId, text)
+            MessageTable2.LoadMessages(tableId, text)
         End Sub
     End Module
 End Namespace
