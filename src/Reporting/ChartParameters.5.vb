@@ -41,7 +41,7 @@ Partial Friend NotInheritable Class ChartParameters
                     'THIS SECTION EXAMINES EACH RECORD AND CLASSIFIES AS EITHER
                     '    ON REQUESTED RECORDS LIST
                     'OR  NOT ON LIST
-                    IsEnabled = IsRowSelected(Priority)
+                    IsEnabled = IsRowIncluded(Priority)
                     If IsEnabled Then 'On list
                         ' IsVisible stays True until a non-empty subgroup value is found, so
                         ' leading rows with an empty value each restart the count here.
@@ -95,7 +95,7 @@ Partial Friend NotInheritable Class ChartParameters
                     'THIS SECTION EXAMINES EACH RECORD AND CLASSIFIES AS EITHER
                     '    ON REQUESTED RECORDS LIST
                     'OR  NOT ON LIST
-                    IsEnabled = IsRowSelected(Priority)
+                    IsEnabled = IsRowIncluded(Priority)
                     If IsEnabled Then 'On list
                         countInGroup = countInGroup + 1
                         If countInGroup > _chartParams.SubgroupSize Then
@@ -162,7 +162,7 @@ Partial Friend NotInheritable Class ChartParameters
                     'THIS SECTION EXAMINES EACH RECORD AND CLASSIFIES AS EITHER
                     '    ON REQUESTED RECORDS LIST
                     'OR  NOT ON LIST
-                    IsEnabled = IsRowSelected(Priority)
+                    IsEnabled = IsRowIncluded(Priority)
                     If IsEnabled Then
                         If IsVisible Then
                             subgroupCell.Row = Priority
@@ -250,7 +250,7 @@ Partial Friend NotInheritable Class ChartParameters
                     'THIS SECTION EXAMINES EACH RECORD AND CLASSIFIES AS EITHER
                     '    ON REQUESTED RECORDS LIST
                     'OR  NOT ON LIST
-                    IsEnabled = IsRowSelected(Priority)
+                    IsEnabled = IsRowIncluded(Priority)
                     If IsEnabled Then
                         caseNumber = caseNumber + 1
                         ' The first group's labels are read on its first row. Later groups read

@@ -442,7 +442,7 @@ L0:     ' get other plot parms
         If Len(_formError) > 0 Then GoTo L4
         _dataSource = 1
         _legendPosition = 1
-        UpdateStatus()
+        WriteNotes()
 
         _userNote = ""
         ' From here, CalcRows and ChartRows are both reloaded from panel objects 9, 10, 11 and 74.
@@ -592,7 +592,7 @@ L1:     ' calculate limits and find outliers
         ' Also skip the summary when writing row data set _formError.
         If Len(_formError) > 0 Then GoTo L4
         WriteSummaryReport()
-        UpdateStatus()
+        WriteNotes()
         ProcDataHelpers.WriteReportHeader(_panel, _headerInfo, "")
         _panel.BuildProcSettingsReport(1, _headerInfo)
 

@@ -10,8 +10,8 @@ Namespace Reporting
         Private Sub ComputeXbarChart()
 
 
-            Call SortRowsAndColumns(_parms.RowStop, _parms.CalcRows)
-            Call SortRowsAndColumns(_parms.RowStop, _parms.ChartRows)
+            Call ControlChartRules.SetRowRange(_parms.RowStop, _parms.CalcRows)
+            Call ControlChartRules.SetRowRange(_parms.RowStop, _parms.ChartRows)
             _parms.First = _parms.CalcRows.First
             _parms.Last = _parms.CalcRows.Last
             ' The loop must cover both the calculation rows and the charted rows, so First and
@@ -67,7 +67,7 @@ Namespace Reporting
                 ' without paying for a check on each row.
                 If _lastVisibleRow Mod 100 = 0 Then ChartHelpers.PollForCancel()
                 If FilterEvaluator.CanShowRow(_lastVisibleRow, True) Then
-                    _showGrid = CheckCols(_lastVisibleRow)
+                    _showGrid = IsRowIncluded(_lastVisibleRow)
                     If _showGrid Then
                         Call ProcDataHelpers.LoadRowValuesOrBlank(_lastVisibleRow, _hatchStyle, _valueItems, _tagItems, _firstVisibleRow)
                         ' A blank row label or point label should not drop the row, so those

@@ -228,7 +228,8 @@ Partial Module MacroRunner
                 DefaultStr = ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(3))
 
                 If Index > 0 Then
-                    ZENDEZO.InputBoxFrm.ShowInputBox(InputPrompt, DefaultStr, InputText)
+                    InputText = DefaultStr
+                    ZENDEZO.EditNameDescFrm.ShowNameDialog(InputText, InputPrompt, "", Nothing)
                     Text = InputText
                     Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1).Position
                         Case 3
@@ -1218,8 +1219,8 @@ Partial Module MacroRunner
                 Dim FilterText As String
                 FilterText = Replace(Trim(ImportSpecParser.GetCellText(GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1))), StringTable.ReadString(201028), StringTable.ReadString(388185))
                 FilterEvaluator.ParseFilterText(FilterText, FilterInfo)
-                ' The filter action also receives whether grouping is active on the active form.
-                Dim FilterAction As New FilterUndoAction2(FilterInfo, AppHost.ActiveDataFactory.GetActiveForm()._groupByDefinition.IsActive)
+                ' The filter action also receives the active form's current filter, which undo restores.
+                Dim FilterAction As New FilterUndoAction2(FilterInfo, AppHost.ActiveDataFactory.GetActiveForm()._groupByDefinition.ActiveFilter)
                 AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.UndoManager.PerformUndoAction(FilterAction)
 
             Case ImportSpecParser.TokenKind.Format43
