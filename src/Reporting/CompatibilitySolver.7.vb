@@ -79,7 +79,7 @@ Namespace Reporting
         ' Every factor needs at least two levels; otherwise the message names the factor number
         ' and the build stops.
         If Weights(Group) < 2 Then
-          _errorMessage = _messages(72) & Format(Group, "")
+          _errorMessage = _messages(72) & Microsoft.VisualBasic.Strings.Format(Group, "")
           Return
         End If
         If Span > 0 Then

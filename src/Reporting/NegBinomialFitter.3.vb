@@ -112,9 +112,9 @@ Namespace Reporting
                 For i = 1 To Modeldata.NumRows.Total
                     Eta = 0.0
                     With ObsData(i)
-                        Eta = .Offset
+                        Eta = .LogT
                         For K3 = 1 To Model.NumActiveXs
-                            Eta += Model.Beta(K3) * .X(Model.IXD(K3))
+                            Eta += Model.Beta(K3) * .Xe(Model.IXD(K3))
                         Next
                         ' Exp overflows a Double a little above 709, so large linear predictors
                         ' get Mu = 1E+300 instead.
@@ -130,16 +130,16 @@ Namespace Reporting
                         ' Mu is set for every row, but only rows that are neither missing nor
                         ' excluded add to the sums. The others get the -1.7E+308 sentinel in all
                         ' residual fields.
-                        If .MissingFlag = 0 And .ExcludeFlag = 0 Then
+                        If .YFlag = 0 And .TFlag = 0 Then
                             NUsed += 1
                             If Model.Iterations = 0 Then
-                                PctResp(NUsed) = .Weight
+                                PctResp(NUsed) = .F
                             End If
                             .Residual = .Y - .Mu
                             If .Mu > 0.0 Then
                                 ' SumY totals the weights of the used rows, not Y. It serves as
                                 ' the sample size for AICn and the BIC forms.
-                                SumY += .Weight
+                                SumY += .F
                                 If StdDev > 0.0 Then
                                     .PearsonResid = .Residual / StdDev
                                 Else
@@ -147,19 +147,19 @@ Namespace Reporting
                                 End If
                                 dfactor = 1.0 + Lambda * .Mu
                                 LogDfactor = Log(dfactor)
-                                LL1 += .Weight * LogFactorialSum(.Y, InvLambda)
-                                LL2 += .Weight * (.Y + InvLambda) * LogDfactor
-                                LL3 += .Weight * .Y * (Eta + LogLambda)
+                                LL1 += .F * LogFactorialSum(.Y, InvLambda)
+                                LL2 += .F * (.Y + InvLambda) * LogDfactor
+                                LL3 += .F * .Y * (Eta + LogLambda)
                                 If .Mu > 0.0 Then
                                     Ratio1 = .Y / .Mu
                                     If Ratio1 > 0.0 Then
-                                        DevA += .Weight * .Y * Log(Ratio1)
+                                        DevA += .F * .Y * Log(Ratio1)
                                     End If
                                 End If
                                 If dfactor > 0.0 Then
                                     Ratio2 = (1.0 + Lambda * .Y) / dfactor
                                     If Ratio2 > 0.0 Then
-                                        DevB += .Weight * (.Y + InvLambda) * Log(Ratio2)
+                                        DevB += .F * (.Y + InvLambda) * Log(Ratio2)
                                     End If
                                 End If
 
@@ -178,24 +178,24 @@ Namespace Reporting
                                             DLLB = LogDfactor - DigammaSum
                                             DLLA = DLLB * InvLambda2
                                             If Lambda > 0.0 And dfactor > 0.0 Then
-                                                Model.Grad(0) += .Weight * (DLLA + (.Y - .Mu) / (Lambda * dfactor))
+                                                Model.Grad(0) += .F * (DLLA + (.Y - .Mu) / (Lambda * dfactor))
                                             End If
                                             D2LLA = DLLA * DLLA + .Mu * InvLambda2 / dfactor
                                             If dfactor > 0.0 Then
                                                 D2LLA += .Mu * InvLambda2 / dfactor
                                             End If
-                                            Model.Hess(0, 0) += .Weight * D2LLA
+                                            Model.Hess(0, 0) += .F * D2LLA
                                         Case Else
-                                            Xj = .X(Model.IXD(K))
-                                            Model.Grad(K) += .Weight * Xj * ((.Y - .Mu) / dfactor)
+                                            Xj = .Xe(Model.IXD(K))
+                                            Model.Grad(K) += .F * Xj * ((.Y - .Mu) / dfactor)
                                             For K5 = K To Model.NumActiveXs
-                                                Xk = .X(Model.IXD(K5))
+                                                Xk = .Xe(Model.IXD(K5))
                                                 If dfactor > 0.0 Then
                                                     ' Expected information for the coefficients, the sum
                                                     ' of w * Xj * Xk * Mu / (1 + Lambda * Mu). Only K5
                                                     ' >= K is accumulated, and each entry is mirrored at
                                                     ' once.
-                                                    Model.Hess(K, K5) += .Weight * Xj * Xk * .Mu / dfactor
+                                                    Model.Hess(K, K5) += .F * Xj * Xk * .Mu / dfactor
                                                     Model.Hess(K5, K) = Model.Hess(K, K5)
                                                 End If
                                             Next
@@ -207,7 +207,7 @@ Namespace Reporting
                                 Else
                                     DevPk = .Y * Log(.Y / .Mu) - .Residual
                                 End If
-                                Modeldata.DevP = Modeldata.DevP + .Weight * DevPk
+                                Modeldata.DevP = Modeldata.DevP + .F * DevPk
                                 .DevianceResid = Sqrt(Abs(DevPk + DevPk))
                                 If .Residual < 0.0 Then
                                     .DevianceResid = -.DevianceResid

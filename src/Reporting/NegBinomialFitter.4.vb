@@ -285,27 +285,27 @@ Namespace Reporting
 						' The quadratic form x'Hx is taken over the active X indices only. Abs
 						' guards against a small negative result from rounding before the square
 						' root.
-						MatrixRoutines.SumIndexedQuadratic(PTemp.NumActiveXs, PTemp.IXD, .XValues, PTemp.HessInv, _standardError)
+						MatrixRoutines.SumIndexedQuadratic(PTemp.NumActiveXs, PTemp.IXD, .Xe, PTemp.HessInv, _standardError)
 						SePred = Math.Sqrt(Math.Abs(_standardError))
 						' The limits are Predicted*(1 ± ZAlpha*SePred). For example, Predicted 10,
 						' SePred 0.1 and ZAlpha 1.96 give 8.04 and 11.96.
-						Lower = .Predicted - Prj.ZAlpha * .Predicted * SePred
-						Upper = .Predicted + Prj.ZAlpha * .Predicted * SePred
+						Lower = .Mu - Prj.ZAlpha * .Mu * SePred
+						Upper = .Mu + Prj.ZAlpha * .Mu * SePred
 						For Item = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
 							If GlobalSettings.CurrentProcDataStorage.ItemIsActive(Item) Then
 								Select Case Item
 									Case 1
-										ProcDataHelpers.StoreDouble(.Predicted, Row, Item, 0)
+										ProcDataHelpers.StoreDouble(.Mu, Row, Item, 0)
 									Case 2
-										If .Predicted > 0.0# Then
-											ProcDataHelpers.StoreDouble(.Predicted * SePred, Row, Item, 0)
+										If .Mu > 0.0# Then
+											ProcDataHelpers.StoreDouble(.Mu * SePred, Row, Item, 0)
 										End If
 									Case 3
 										ProcDataHelpers.StoreDouble(Lower, Row, Item, 0)
 									Case 4
 										ProcDataHelpers.StoreDouble(Upper, Row, Item, 0)
 									Case 5
-										If .MissingY = 0 And .MissingX = 0 And .Excluded = 0 Then
+										If .YFlag = 0 And .TFlag = 0 And .FreqFlag = 0 Then
 											ProcDataHelpers.StoreDouble(.Residual, Row, Item, 0)
 										Else
 											' Rows with missing values or excluded rows get
@@ -313,14 +313,14 @@ Namespace Reporting
 											ProcDataHelpers.StoreDouble(-1.7E+308, Row, Item, 0)
 										End If
 									Case 6
-										If .MissingY = 0 And .MissingX = 0 And .Excluded = 0 Then
-											ProcDataHelpers.StoreDouble(.PearsonResidual, Row, Item, 0)
+										If .YFlag = 0 And .TFlag = 0 And .FreqFlag = 0 Then
+											ProcDataHelpers.StoreDouble(.PearsonResid, Row, Item, 0)
 										Else
 											ProcDataHelpers.StoreDouble(-1.7E+308, Row, Item, 0)
 										End If
 									Case 7
-										If .MissingY = 0 And .MissingX = 0 And .Excluded = 0 Then
-											.CorrectedResidual = ComputeCorrectedStatistic(PTemp.Beta(0), .Predicted, .Actual)
+										If .YFlag = 0 And .TFlag = 0 And .FreqFlag = 0 Then
+											.CorrectedResidual = ComputeCorrectedStatistic(PTemp.Beta(0), .Mu, .Y)
 											ProcDataHelpers.StoreDouble(.CorrectedResidual, Row, Item, 0)
 										Else
 											ProcDataHelpers.StoreDouble(-1.7E+308, Row, Item, 0)
@@ -329,7 +329,7 @@ Namespace Reporting
 										For Col = 1 To Prj.Mdl.NumXs - Prj.Mdl.Intercept
 											' Column 0 of the output holds the first non-intercept
 											' X, so the intercept column is skipped.
-											ProcDataHelpers.StoreDouble(.XValues(Col + Prj.Mdl.Intercept), Row, Item, Col - 1)
+											ProcDataHelpers.StoreDouble(.Xe(Col + Prj.Mdl.Intercept), Row, Item, Col - 1)
 										Next 'Col
 								End Select
 							End If

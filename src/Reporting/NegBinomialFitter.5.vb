@@ -26,19 +26,19 @@ Partial Friend NotInheritable Class NegBinomialFitter
 
 			ReDim _rowValues(7)
 			With _dataRows(i)
-				_rowValues(1) = .RowLabel
-				_rowValues(2) = ListSamples.FormatNumberValue(.XValue, _formatStrings(7))
-				_rowValues(3) = ListSamples.FormatScaledValue(_zeroValue, .YPred, _formatStrings(9))
+				_rowValues(1) = .id
+				_rowValues(2) = ListSamples.FormatNumberValue(.Y, _formatStrings(7))
+				_rowValues(3) = ListSamples.FormatScaledValue(_zeroValue, .Mu, _formatStrings(9))
 
 				'Finds the Standard Error of the Regression 
-				MatrixRoutines.SumIndexedQuadratic(n.NumActiveXs, n.IXD, .Covar, n.HessInv, _standardError)
+				MatrixRoutines.SumIndexedQuadratic(n.NumActiveXs, n.IXD, .Xe, n.HessInv, _standardError)
 
 				Dim StdError As Double
-				If .YPred > 0 Then
+				If .Mu > 0 Then
 					' The root of the quadratic form is multiplied by the prediction to put the
 					' error on the count scale. Abs keeps Sqrt defined if the form comes out
 					' slightly negative.
-					StdError = .YPred * System.Math.Sqrt(System.Math.Abs(_standardError))   'Standard errors
+					StdError = .Mu * System.Math.Sqrt(System.Math.Abs(_standardError))   'Standard errors
 				Else
 					' -1.7E+308 marks an undefined standard error when the prediction is not
 					' positive.
@@ -48,11 +48,11 @@ Partial Friend NotInheritable Class NegBinomialFitter
 
 				Dim LLimit As Double
 				Dim ULimit As Double
-				LLimit = .YPred - r.ZAlpha * StdError
-				ULimit = .YPred + r.ZAlpha * StdError
+				LLimit = .Mu - r.ZAlpha * StdError
+				ULimit = .Mu + r.ZAlpha * StdError
 				_rowValues(5) = ListSamples.FormatScaledValue(_zeroValue, LLimit, _formatStrings(9))
 				_rowValues(6) = ListSamples.FormatScaledValue(_zeroValue, ULimit, _formatStrings(9))
-				_rowValues(7) = ListSamples.FormatNumberValue(.Exposure, _formatStrings(8))
+				_rowValues(7) = ListSamples.FormatNumberValue(.T, _formatStrings(8))
 				AutoReportModule.AppendValues(_rowValues(1), _defaultAlignment, _rowValues(2), _defaultAlignment, _rowValues(3), _defaultAlignment, _rowValues(4), _defaultAlignment, _rowValues(5), _defaultAlignment, _rowValues(6), _defaultAlignment, _rowValues(7), _defaultAlignment, _reportDocument, "", 0)
 
 			End With
@@ -161,13 +161,13 @@ Partial Friend NotInheritable Class NegBinomialFitter
 			Dim evsmn As Double
 			Dim EVMu As Double
 			With _dataRows(i)
-				_rowValues(1) = .RowLabel
-				npx = .Exposure
+				_rowValues(1) = .id
+				npx = .T
 				' A non-positive exposure is treated as 1 so the division stays defined.
 				If (npx <= 0) Then npx = 1
 				' Rescales the prediction to the report exposure. YPred 6 at exposure 2 becomes 15
 				' at exposure 5.
-				evsmn = .YPred / npx * r.Exposure
+				evsmn = .Mu / npx * r.Exposure
 				_rowValues(2) = ListSamples.FormatScaledValue(_zeroValue, evsmn, _formatStrings(9))
 				If (evsmn > 0) Then
 					MSE = System.Math.Log(evsmn)

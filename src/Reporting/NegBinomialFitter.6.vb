@@ -32,13 +32,13 @@ Namespace Reporting
                 ReDim _rowValues(7)
                 ' _dataRows is indexed from 1 and must hold at least NumRows.Total entries.
                 With _dataRows(I)
-                    _rowValues(1) = .Label
-                    _rowValues(2) = ListSamples.FormatNumberValue(.Actual, _formatStrings(7))
-                    _rowValues(3) = ListSamples.FormatScaledValue(_zeroValue, .Predicted, _formatStrings(9))
+                    _rowValues(1) = .id
+                    _rowValues(2) = ListSamples.FormatNumberValue(.Y, _formatStrings(7))
+                    _rowValues(3) = ListSamples.FormatScaledValue(_zeroValue, .Mu, _formatStrings(9))
                     _rowValues(4) = ListSamples.FormatScaledValue(_zeroValue, .Residual, _formatStrings(2))
-                    _rowValues(5) = ListSamples.FormatScaledValue(_zeroValue, .LowerLimit, _formatStrings(10))
-                    _rowValues(6) = ListSamples.FormatScaledValue(_zeroValue, .UpperLimit, _formatStrings(10))
-                    _rowValues(7) = ListSamples.FormatNumberValue(.TimeValue, _formatStrings(8))
+                    _rowValues(5) = ListSamples.FormatScaledValue(_zeroValue, .PearsonResid, _formatStrings(10))
+                    _rowValues(6) = ListSamples.FormatScaledValue(_zeroValue, .DevianceResid, _formatStrings(10))
+                    _rowValues(7) = ListSamples.FormatNumberValue(.T, _formatStrings(8))
                 End With
                 Call AutoReportModule.AppendValues(_rowValues(1), _defaultAlignment, _rowValues(2), _defaultAlignment, _rowValues(3), _defaultAlignment, _rowValues(4), _defaultAlignment, _rowValues(5), _defaultAlignment, _rowValues(6), _defaultAlignment, _rowValues(7), _defaultAlignment, _reportDocument, "", 0)
             Next I
