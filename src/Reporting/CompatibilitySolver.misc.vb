@@ -1,6 +1,11 @@
 Namespace Reporting
     Partial Friend NotInheritable Class CompatibilitySolver
 
+        ''' <summary>The report's rulers, in their plainest form.</summary>
+        Private Sub LoadRulerData()
+            PlainRulers.SetPlainTabs(Rulers)
+        End Sub
+
         ''' <summary>
         ''' The number of ways to choose k of n factors, n! / (k! (n - k)!): the number of terms of
         ''' order k in the binomial expansion. 0 when k is outside 0 to n.

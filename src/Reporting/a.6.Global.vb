@@ -229,7 +229,7 @@ Partial Module MacroRunner
 
                 If Index > 0 Then
                     InputText = DefaultStr
-                    ZENDEZO.EditNameDescFrm.ShowNameDialog(InputText, InputPrompt, "", Nothing)
+                    ZENDEZO.EditNameDescFrm.ShowNameDialog(InputText, InputPrompt, "", AppHost.ActiveDataFactory.GetActiveForm())
                     Text = InputText
                     Select Case GlobalSettings.CurrentSheetSettings.Statements(GlobalSettings.CurrentSheetSettings.RecordId).Arguments(1).Position
                         Case 3

@@ -1,0 +1,10 @@
+Namespace Reporting
+Partial Friend NotInheritable Class ScatterPlotExporter
+
+    ''' <summary>The report's rulers, in their plainest form.</summary>
+    Private Sub SeedRulerDefaults()
+        PlainRulers.SetPlainTabs(RulerDefinitions)
+    End Sub
+
+End Class
+End Namespace
