@@ -3,7 +3,7 @@ Partial Friend NotInheritable Class ChartCalculator
 
     ''' <summary>The report's rulers, in their plainest form.</summary>
     Private Sub DefineRulers()
-        PlainRulers.SetPlainTabs(_rulers)
+        _rulers = AutoReportModule.PlainRulers(UBound(_rulers))
     End Sub
 
 End Class

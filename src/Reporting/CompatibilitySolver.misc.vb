@@ -3,7 +3,7 @@ Namespace Reporting
 
         ''' <summary>The report's rulers, in their plainest form.</summary>
         Private Sub LoadRulerData()
-            PlainRulers.SetPlainTabs(Rulers)
+            Rulers = AutoReportModule.PlainRulers(UBound(Rulers))
         End Sub
 
         ''' <summary>

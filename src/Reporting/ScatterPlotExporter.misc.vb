@@ -3,7 +3,7 @@ Partial Friend NotInheritable Class ScatterPlotExporter
 
     ''' <summary>The report's rulers, in their plainest form.</summary>
     Private Sub SeedRulerDefaults()
-        PlainRulers.SetPlainTabs(RulerDefinitions)
+        RulerDefinitions = AutoReportModule.PlainRulers(UBound(RulerDefinitions))
     End Sub
 
 End Class
