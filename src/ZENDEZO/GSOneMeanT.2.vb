@@ -494,7 +494,7 @@ Partial Public NotInheritable Class GSOneMeanT
         ' it must stay equal to the upper bound of _looks.
         ItemCount = _looks(0).NumStages
 
-        Call FinishStages()
+        Call ComputeCumulativeStages(_looks, MeanSettings)
 
         ' NumStagesData is set by FinishStages. Because PageWidth copies it, every boundary loop
         ' below covers looks 0 to NumStagesData.
@@ -502,7 +502,7 @@ Partial Public NotInheritable Class GSOneMeanT
 
         PageWidth = MaxStages
 
-        Call ComputeInformationLevels()
+        Call ComputeLookInformation(_looks, MaxStages, MeanSettings.RemainLookProps, _looks(0).Sig1K, AddressOf RENLEVO.ComputeInformation, True)
 
         ' If every planned stage has data, the last stage is left out of the check below, because
         ' its proportion reaches 1 anyway. For example, 4 planned and 4 observed checks stages 1

@@ -457,7 +457,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
 				Next
 			Next
 			_lookCount = _looks(0).NumStages
-			CalcInfoValData()
+			ComputeCumulativeStages(_looks, _meanType)
 			' _roundingDigits holds the number of data stages here. It bounds every CurrentStage
 			' loop below, covering looks 0 to that count.
 			FinalGroup = _looks(0).NumStagesData

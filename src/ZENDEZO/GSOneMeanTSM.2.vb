@@ -493,7 +493,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 			' it.
 			_lookCount = _looks(0).NumStages
 
-			InterimAnalysis()
+			ComputeCumulativeStages(_looks, _meanType)
 
 			' LeftMargin bounds every per-stage loop below, so only looks 0 to NumStagesData are
 			' filled.

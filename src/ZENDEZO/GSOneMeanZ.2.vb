@@ -478,10 +478,10 @@ Partial Public NotInheritable Class GSOneMeanZ
         Next
 
         _groupCount = _looks(0).NumStages
-        PrepareStages()
+        ComputeCumulativeStages(_looks, MeanType)
         _finalStep = _looks(0).NumStagesData
         StartColumn = _finalStep
-        ComputeStageTables()
+        ComputeLookInformation(_looks, _finalStep, MeanType.RemainLookProps, _looks(0).Sig1K, AddressOf RENLEVO.ComputeInformation)
 
         ' When data covers every stage, only the looks before the last are checked, because the
         ' last look may reach 1. For example, 4 stages with 4 data stages checks looks 1 to 3.

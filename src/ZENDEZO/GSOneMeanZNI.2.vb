@@ -810,10 +810,10 @@ Partial Public NotInheritable Class GSOneMeanZNI
             ' Seed is the number of stages with data. It bounds every per-stage loop below, so
             ' only looks 0 to Seed get boundaries and nominal levels.
             LookCount = Looks(0).NumStages
-            PrepareLooks()
+            ComputeCumulativeStages(Looks, _meanType)
             _completedStages = Looks(0).NumStagesData
             Seed = _completedStages
-            ComputeInformation()
+            ComputeLookInformation(Looks, Seed, _meanType.RemainLookProps, Looks(0).Sig1K, AddressOf RENLEVO.ComputeInformation)
 
             ' When every stage has data, the last look is left out because its fraction is
             ' expected to reach 1. Any earlier look at 1 or more is rejected. With 4 stages all

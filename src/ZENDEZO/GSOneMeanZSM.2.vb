@@ -494,10 +494,10 @@ Namespace ZENDEZO
             ' number of stages with data, read after FillActualInformation has run, and
             ' SelectedRowIndex bounds the entries filled in the boundary loops.
             LastIndex = Looks(0).NumStages
-            FillActualInformation()
+            ComputeCumulativeStages(Looks, _meanType)
             FirstIndex = Looks(0).NumStagesData
             SelectedRowIndex = FirstIndex
-            ComputeStageInformation()
+            ComputeLookInformation(Looks, FirstIndex, _meanType.RemainLookProps, Looks(0).Sig1K, AddressOf RENLEVO.ComputeInformation)
 
             ' The final look may reach a fraction of 1, so it is left out of the check when the
             ' data already cover every stage. Any earlier look at 1 or above stops the run with a

@@ -498,13 +498,13 @@ Namespace ZENDEZO
 
             ' Limit sets the Pow arrays to the same 0 to Limit + 1 range as Looks.
             Limit = Looks(0).NumStages
-            Call PrepareStages()
+            Call ComputeCumulativeStages(Looks, MeanType)
 
             ' TopMargin is taken after PrepareStages and bounds every per-look loop below, from
             ' look 0 to TopMargin.
             Anchor = Looks(0).NumStagesData
             TopMargin = Anchor
-            Call ComputeStageValues()
+            Call ComputeLookInformation(Looks, Anchor, MeanType.RemainLookProps, Looks(0).Sig2K, AddressOf PoissonInformation)
             ' When data exist for every stage, the last stage is left out of the check, since its
             ' proportion is expected to reach 1. Otherwise every data stage is checked. Any
             ' checked proportion of 1 or more stops the run. For example, with 3 stages, the

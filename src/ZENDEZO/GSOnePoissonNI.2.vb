@@ -558,7 +558,7 @@ Partial Public NotInheritable Class GSOnePoissonNI
 
 		_lookCount = _looks(0).NumStages
 
-		ComputeStageInfo()
+		ComputeCumulativeStages(_looks, _groupMean)
 
 		_lastIndex = _looks(0).NumStagesData
 		PeriodCount = _lastIndex

@@ -563,7 +563,7 @@ Partial Public NotInheritable Class GSOnePoissonSM
 
             ' LookCount sizes all the work arrays below.
             LookCount = _lookTypes(0).NumStages
-            ComputeSummary()
+            ComputeCumulativeStages(_lookTypes, _meanType)
 
             ' _minEnrollment, copied from NumStagesData, is the last look row filled in every
             ' per-look loop below.

@@ -491,10 +491,10 @@ Partial Public NotInheritable Class GSOneProp
 			' Count and ReportHeight are fixed before RecalculateStages runs. The Look array sizes
 			' and the row loops below therefore use the values from before the recalculation.
 			Count = _looks(0).NumStages
-			DeleteGridVar()
+			ComputeCumulativeStages(_looks, GroupMeanSettings)
 			Threshold = _looks(0).NumStagesData
 			ReportHeight = Threshold
-			RecalculateStages()
+			ComputeLookInformation(_looks, Threshold, GroupMeanSettings.RemainLookProps, _looks(0).Sig2K, AddressOf ProportionInformation)
 			' When every look has data, the final look is left out of the check, so only interim
 			' looks must stay below a fraction of 1. Example: 4 looks with fractions 0.3, 0.6, 1.0
 			' and 1.0 stop with an input message at look 3.

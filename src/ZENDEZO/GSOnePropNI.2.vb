@@ -583,7 +583,7 @@ Namespace ZENDEZO
 			Next
 
 			_stageCount = _looks(0).NumStages
-			ComputeStageStatistics()
+			ComputeCumulativeStages(_looks, _meanType)
 			SectionCount = _looks(0).NumStagesData
 			Height = SectionCount
 			ComputeInformation()

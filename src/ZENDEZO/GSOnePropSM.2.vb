@@ -496,7 +496,7 @@ Partial Public NotInheritable Class GSOnePropSM
         Next
 
         _lookCount = _looks(0).NumStages
-        ComputeStageInformation()
+        ComputeCumulativeStages(_looks, MeanSpec)
         InterimLook = _looks(0).NumStagesData
         _lastLook = InterimLook
         ComputeInformationLevels()

@@ -621,7 +621,7 @@ Partial Public NotInheritable Class GSOneSurv
         ' ComputeStageData must run before NumStagesData is read. _followUpMonths then bounds
         ' every per-look loop below, from 0 to the number of stages with data.
         LastIndex = Looks(0).NumStages
-        ComputeStageTotals()
+        ComputeCumulativeStages(Looks, _meanResults)
         FirstIndex = Looks(0).NumStagesData
         _followUpMonths = FirstIndex
         ComputeInterimInfo()

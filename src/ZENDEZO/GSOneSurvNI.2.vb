@@ -365,7 +365,7 @@ Partial Public NotInheritable Class GSOneSurvNI
             If Looks(i).Z = -1.7E+308 Then _fontFamily = StringTable.ReadString(1131403) : GoTo ErrorHandler
         Next
         ' MaxStage sets the top index, MaxStage + 1, of every boundary work array below.
-        MaxStage = Looks(0).NumStages : Call ComputeStageTotals()
+        MaxStage = Looks(0).NumStages : Call ComputeCumulativeStages(Looks, MeanType)
 
         ' _tickCount limits which looks receive boundary values later: 0 through NumStagesData.
         FinalStageNumber = Looks(0).NumStagesData : _tickCount = FinalStageNumber : Call ComputeInformationValues()

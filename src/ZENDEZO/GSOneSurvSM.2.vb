@@ -649,7 +649,7 @@ Partial Public NotInheritable Class GSOneSurvSM
             ' NumLooks is the planned stage count; InterimStageCount is the number of stages with
             ' data.
             NumLooks = Looks(0).NumStages
-            ComputeStageProportions()
+            ComputeCumulativeStages(Looks, MeanModel)
             InterimStageCount = Looks(0).NumStagesData
             ' _startIndex bounds every later look loop, so only the design look and the looks with
             ' data receive bounds.

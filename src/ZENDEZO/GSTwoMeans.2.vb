@@ -476,7 +476,7 @@ Partial Public NotInheritable Class GSTwoMeans
         Next
 
         _groupCount = _looks(0).NumStages
-        SetLookNumbers()
+        ComputeCumulativeStages(_looks, MeanType)
         _lastIndex = _looks(0).NumStagesData
         IntSetting05 = _lastIndex
         ComputeStages()

@@ -681,7 +681,7 @@ Namespace ZENDEZO
             ' _groupCount stays equal to NumStages. NumStagesData is read only after
             ' ComputeStageSigmas, and _marginTop bounds every per-look loop that follows.
             _groupCount = _looks(0).NumStages
-            Call ComputePercentInfo()
+            Call ComputeCumulativeStages(_looks, _meanSettings)
             _referenceGroup = _looks(0).NumStagesData
             _marginTop = _referenceGroup
             Call ComputeInformation()

@@ -540,7 +540,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
         ' GroupCount + 1 is the upper bound used for every working look array below, matching
         ' _looks.
         GroupCount = _looks(0).NumStages
-        ComputeStageStatistics()
+        ComputeCumulativeStages(_looks, _meanParams)
         CurrentIndex = _looks(0).NumStagesData
         ' _firstStage bounds every loop over looks below, so only looks 0.._firstStage get
         ' boundaries filled in.

@@ -556,7 +556,7 @@ Partial Public NotInheritable Class GSTwoMeansT
         ' MaxStageIndex is the planned stage count. TopStageCount and _dimension hold the number
         ' of stages with data, which bounds the per-look loops below.
         MaxStageIndex = _looks(0).NumStages
-        SetNumStagesData()
+        ComputeCumulativeStages(_looks, _meanType)
         TopStageCount = _looks(0).NumStagesData
         _dimension = TopStageCount
         ComputeStageTable()

@@ -501,7 +501,7 @@ Namespace ZENDEZO
 				' StageCount equals NumLooks, so StageCount + 1 is the top index of _looks. All
 				' the working arrays below are sized to match.
 				StageCount = _looks(0).NumStages
-				ComputeSigmaBoundaries()
+				ComputeCumulativeStages(_looks, _groupMeanType)
 				' FifthIndex bounds every per-look loop from here on. GroupSizes is indexed by it
 				' too, and GroupSizes is sized to NumStages, so NumStagesData must not exceed
 				' NumStages.

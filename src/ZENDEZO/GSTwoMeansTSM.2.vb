@@ -458,7 +458,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
       ' _groupCount is set here because the working look arrays below are sized from _groupCount +
       ' 1.
       _groupCount = _looks(0).NumStages
-      ComputeStageSigmas()
+      ComputeCumulativeStages(_looks, MeanType)
       ' This is taken after ComputeStageSigmas runs. The loops over 0 to _yAxisIndex cover look 0
       ' plus each completed look.
       _completedLooks = _looks(0).NumStagesData

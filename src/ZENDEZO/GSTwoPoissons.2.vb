@@ -520,7 +520,7 @@ Partial Public NotInheritable Class GSTwoPoissons
         ' _lastIndex must be set before ComputeTables runs. Span is taken from NumStagesData only
         ' after ComputeTables.
         _lastIndex = _looks(0).NumStages
-        ComputeTables()
+        ComputeCumulativeStages(_looks, MeanType)
 
         'Start up table
         _firstIndex = _looks(0).NumStagesData

@@ -706,7 +706,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 									_rowValues(11) = FormatValue(TimeInterim, TimeNow, PCumLessU(TimeInterim), _ratioFormat)
 								End If
 							End With
-							AutoReportModule.AppendValues(_rowValues(0), 0, _rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _rowValues(8), 0, _rowValues(9), 0, _rowValues(10), 0, _rowValues(11), 0, _outputState, "", 0)
+							AutoReportModule.WriteFormattedValues(_rowValues(0), 0, _rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _rowValues(8), 0, _rowValues(9), 0, _rowValues(10), 0, _rowValues(11), 0, _outputState, "", 0)
 						' The counting is the same as in case 4, so an edit to one usually belongs
 						' in the other too.
 						Case 7
@@ -965,7 +965,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 									_rowValues(11) = FormatValue(TimeInterim, TimeNow, PCumLessU(TimeInterim), _ratioFormat)
 								End If
 							End With
-							AutoReportModule.AppendValues(_rowValues(0), 0, _rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _rowValues(8), 0, _rowValues(9), 0, _rowValues(10), 0, _rowValues(11), 0, _outputState, "", 0)
+							AutoReportModule.WriteFormattedValues(_rowValues(0), 0, _rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _rowValues(8), 0, _rowValues(9), 0, _rowValues(10), 0, _rowValues(11), 0, _outputState, "", 0)
 					End Select
 				Next TimeInterim
 				If TimeNow < MaxStage Then

@@ -553,7 +553,7 @@ Namespace ZENDEZO
             Next
 
             MaxStage = _looks(0).NumStages
-            ComputeStageStatistics()
+            ComputeCumulativeStages(_looks, _meanType)
             MaxIterations = _looks(0).NumStagesData
             MarginTop = MaxIterations
             ComputeInformation()

@@ -528,7 +528,7 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
         Next
 
         _lookCount = _looks(0).NumStages
-        ComputeStageStatistics()
+        ComputeCumulativeStages(_looks, _meanType)
         _interimStage = _looks(0).NumStagesData
         _tickCount = _interimStage
         ComputeInformationLevels()

@@ -567,7 +567,7 @@ Namespace ZENDEZO
 
             Size = _looks(0).NumStages
 
-            Call ComputeStageInfo()
+            Call ComputeCumulativeStages(_looks, MeanResults)
 
             ' NumStagesData is only known after MeanppAnalysis, so this must follow that call.
             ' _rightMargin bounds the stage loops over _looks and _sampleSizes, so it must not

@@ -682,7 +682,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
 									RowBuffer(11) = FormatValue(Look, OnePropCount, ReversalRates(Look), PropsFormat)
 								End If
 							End With
-							AutoReportModule.AppendValues(RowBuffer(0), 0, RowBuffer(1), 0, RowBuffer(2), 0, RowBuffer(3), 0, RowBuffer(4), 0, RowBuffer(5), 0, RowBuffer(6), 0, RowBuffer(7), 0, RowBuffer(8), 0, RowBuffer(9), 0, RowBuffer(10), 0, RowBuffer(11), 0, Report, "", 0)
+							AutoReportModule.WriteFormattedValues(RowBuffer(0), 0, RowBuffer(1), 0, RowBuffer(2), 0, RowBuffer(3), 0, RowBuffer(4), 0, RowBuffer(5), 0, RowBuffer(6), 0, RowBuffer(7), 0, RowBuffer(8), 0, RowBuffer(9), 0, RowBuffer(10), 0, RowBuffer(11), 0, Report, "", 0)
 						' Same counting rules as design 4.
 						Case 7
 							With _looks(OnePropCount)
@@ -944,7 +944,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
 									RowBuffer(11) = FormatValue(Look, OnePropCount, ReversalRates(Look), PropsFormat)
 								End If
 							End With
-							AutoReportModule.AppendValues(RowBuffer(0), 0, RowBuffer(1), 0, RowBuffer(2), 0, RowBuffer(3), 0, RowBuffer(4), 0, RowBuffer(5), 0, RowBuffer(6), 0, RowBuffer(7), 0, RowBuffer(8), 0, RowBuffer(9), 0, RowBuffer(10), 0, RowBuffer(11), 0, Report, "", 0)
+							AutoReportModule.WriteFormattedValues(RowBuffer(0), 0, RowBuffer(1), 0, RowBuffer(2), 0, RowBuffer(3), 0, RowBuffer(4), 0, RowBuffer(5), 0, RowBuffer(6), 0, RowBuffer(7), 0, RowBuffer(8), 0, RowBuffer(9), 0, RowBuffer(10), 0, RowBuffer(11), 0, Report, "", 0)
 					End Select
 				Next Look
 				If OnePropCount < EntryCount Then

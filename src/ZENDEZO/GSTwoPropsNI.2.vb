@@ -570,7 +570,7 @@ Namespace ZENDEZO
             Next
 
             EntryCount = _looks(0).NumStages
-            ComputeMeanResults()
+            ComputeCumulativeStages(_looks, _meanType)
             ' Height, the upper bound of the stage loops below, is the number of stages with data.
             BaseIndex = _looks(0).NumStagesData
             Height = BaseIndex

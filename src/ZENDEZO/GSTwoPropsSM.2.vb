@@ -547,7 +547,7 @@ Namespace ZENDEZO
             Next
 
             StageCount = _looks(0).NumStages
-            ComputeStageProportions()
+            ComputeCumulativeStages(_looks, _meanType)
             ' MarginTop bounds every per-record loop below, so it must be set from NumStagesData
             ' before those loops run.
             _finalStage = _looks(0).NumStagesData

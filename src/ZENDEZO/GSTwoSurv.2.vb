@@ -703,7 +703,7 @@ Partial Public NotInheritable Class GSTwoSurv
         ' LastIndex is the planned stage count. LayerIndex is the number of stages with data, as
         ' set up by SetupStages. It bounds every CurrentStage loop below.
         LastIndex = _looks(0).NumStages
-        ComputeStageStatistics()
+        ComputeCumulativeStages(_looks, _meanType)
         CurrentLook = _looks(0).NumStagesData
         LayerIndex = CurrentLook
         RecalculateLooks()

@@ -656,7 +656,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
         ' Standard deviations are computed before the stages. _startIndex fixes how many data
         ' looks get boundaries in the loops below.
         LookCount = _looks(0).NumStages
-        ComputeInformation()
+        ComputeCumulativeStages(_looks, _meanType)
         _groupIndex = _looks(0).NumStagesData
         _startIndex = _groupIndex
         ComputeStages()

@@ -825,7 +825,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 									_cells(11) = FormatValue(LookNum, R, BoundFutLoPlot(LookNum), _percentFormat)
 								End If
 							End With
-							AutoReportModule.AppendValues(_cells(0), 0, _cells(1), 0, _cells(2), 0, _cells(3), 0, _cells(4), 0, _cells(5), 0, _cells(6), 0, _cells(7), 0, _cells(8), 0, _cells(9), 0, _cells(10), 0, _cells(11), 0, _report, "", 0)
+							AutoReportModule.WriteFormattedValues(_cells(0), 0, _cells(1), 0, _cells(2), 0, _cells(3), 0, _cells(4), 0, _cells(5), 0, _cells(6), 0, _cells(7), 0, _cells(8), 0, _cells(9), 0, _cells(10), 0, _cells(11), 0, _report, "", 0)
 						Case 7
 							With _looks(R)
 								If (_looks(0).AlternativeHypo = 2) Then
@@ -1076,7 +1076,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 									_cells(11) = FormatValue(LookNum, R, BoundFutLoPlot(LookNum), _percentFormat)
 								End If
 							End With
-							AutoReportModule.AppendValues(_cells(0), 0, _cells(1), 0, _cells(2), 0, _cells(3), 0, _cells(4), 0, _cells(5), 0, _cells(6), 0, _cells(7), 0, _cells(8), 0, _cells(9), 0, _cells(10), 0, _cells(11), 0, _report, "", 0)
+							AutoReportModule.WriteFormattedValues(_cells(0), 0, _cells(1), 0, _cells(2), 0, _cells(3), 0, _cells(4), 0, _cells(5), 0, _cells(6), 0, _cells(7), 0, _cells(8), 0, _cells(9), 0, _cells(10), 0, _cells(11), 0, _report, "", 0)
 					End Select
 				Next LookNum
 

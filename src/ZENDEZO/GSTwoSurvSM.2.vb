@@ -745,7 +745,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
       ' with LookCount + 1, so they hold indices 0 to LookCount + 1.
       LookCount = _looks(0).NumStages
 
-      ComputeStageStatistics()
+      ComputeCumulativeStages(_looks, _meanSpec)
 
       ' The look loops below run from 0 to _minTick, the data stage count as it stands after
       ' ComputeStageSigmas.
