@@ -24,9 +24,10 @@ Partial Module GroupSequentialModule
             looks(stage).Dif.N = total1 + total2
         Next stage
 
+        ' Preserve keeps the panel's sigmas at index 0, which the simulations read afterwards.
         ReDim meanType.PctN(numStages)
-        ReDim meanType.Sigma1(numStages)
-        ReDim meanType.Sigma2(numStages)
+        ReDim Preserve meanType.Sigma1(numStages)
+        ReDim Preserve meanType.Sigma2(numStages)
         ReDim meanType.Info(numStages)
 
         If looks(numStages).Dif.N > 0 Then
@@ -167,6 +168,98 @@ Partial Module GroupSequentialModule
                     .InfoPropsAct(k) = looks(0).InfoPropsAct(k)
                     If fillDf Then .df(k) = .N1(k) - 1
                 Next k
+            End If
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Reads one look of a one-sample mean design from the sheet. A row counts for look stage when
+    ''' its stage value (column stageVarNo) lies between 1 and stage, so the looks are cumulative,
+    ''' and only while stage does not pass the largest stage in the data. The values of column
+    ''' dataVarNo go to looks(stage).X1 with their stages in Look1; M1 gets N, mean, sum of squares,
+    ''' variance and standard deviation (n - 1), looks(0).N1In(stage) the count. Diff is the mean less
+    ''' the mean under H0 (looks(0).Mean2Design), Dif.StdDev its standard error: knownSigma / sqrt(n)
+    ''' when a known sigma is given (z test), else SD / sqrt(n) with dfData = n - 1 (t test); Z is
+    ''' Diff over that error, -1.7E+308 when it cannot be computed. Example: n 16, mean 5.5, H0 5,
+    ''' SD 2 gives a standard error of 0.5 and Z = 1.
+    ''' </summary>
+    Friend Sub CollectOneMeanStage(ByVal looks() As LookType, ByVal stage As Integer, ByVal rowCount As Integer,
+                                   ByVal stageVarNo As Integer, ByVal dataVarNo As Integer, ByVal knownSigma As Double)
+        Dim stageValue As Values.ValueType
+        Dim dataValue As Values.ValueType
+        Dim maxStage As Double = 0
+        stageValue.VarNo = stageVarNo
+        stageValue.InternalType = ZENDEZO.Enums._InternalType.Numeric
+        dataValue.VarNo = dataVarNo
+        dataValue.InternalType = ZENDEZO.Enums._InternalType.Numeric
+
+        ' The first pass finds the largest stage in the data.
+        For row As Integer = 1 To rowCount
+            If row Mod 1000 = 1 Then ChartHelpers.PollForCancel()
+            If FilterEvaluator.CanShowRow(row, True) Then
+                stageValue.Row = row
+                Dim s As Object = ProcDataHelpers.GetSheetValue(stageValue)
+                If Not stageValue.IsMissing AndAlso IsNumeric(s) AndAlso CDbl(s) > maxStage Then maxStage = CDbl(s)
+            End If
+        Next row
+
+        With looks(stage)
+            ReDim .X1(rowCount)
+            ReDim .Look1(rowCount)
+            MultiGroupAnalysis.ResetMean(.M1)
+            If stage <= maxStage Then
+                For row As Integer = 1 To rowCount
+                    If row Mod 1000 = 1 Then ChartHelpers.PollForCancel()
+                    If FilterEvaluator.CanShowRow(row, True) Then
+                        stageValue.Row = row
+                        dataValue.Row = row
+                        Dim s As Object = ProcDataHelpers.GetSheetValue(stageValue)
+                        Dim v As Object = ProcDataHelpers.GetSheetValue(dataValue)
+                        If Not stageValue.IsMissing AndAlso Not dataValue.IsMissing AndAlso IsNumeric(s) AndAlso IsNumeric(v) _
+                           AndAlso 1 <= CDbl(s) AndAlso CDbl(s) <= stage Then
+                            .M1.N += 1
+                            .X1(CInt(.M1.N)) = CDbl(v)
+                            .Look1(CInt(.M1.N)) = CInt(s)
+                            .M1.Mean += CDbl(v)
+                        End If
+                    End If
+                Next row
+            End If
+            looks(0).N1In(stage) = .M1.N
+
+            .M1.SumSquares = 0
+            .M1.Var = 0
+            .M1.StdDev = 0
+            If .M1.N >= 1 Then
+                .M1.Mean = .M1.Mean / .M1.N
+                For i As Integer = 1 To CInt(.M1.N)
+                    .M1.SumSquares += (.X1(i) - .M1.Mean) ^ 2
+                Next i
+                If .M1.N >= 2 Then
+                    .M1.Var = .M1.SumSquares / (.M1.N - 1)
+                    .M1.StdDev = Math.Sqrt(.M1.Var)
+                End If
+                .Diff = .M1.Mean - looks(0).Mean2Design
+                .Dif.Mean = .Diff
+            Else
+                .Diff = -1.7E+308
+                .Dif.Mean = -1.7E+308
+            End If
+
+            .Dif.StdDev = 0
+            If knownSigma > 0 AndAlso .M1.N >= 1 Then
+                .Dif.StdDev = knownSigma / Math.Sqrt(.M1.N)
+            ElseIf .M1.N >= 2 Then
+                .Dif.StdDev = .M1.StdDev / Math.Sqrt(.M1.N)
+                .dfData = .M1.N - 1
+            End If
+            .M1.SE = .Dif.StdDev
+            .Dif.Var = .Dif.StdDev * .Dif.StdDev
+            .SDdiff = .Dif.StdDev
+            If .Dif.StdDev > 0 Then
+                .Z = .Diff / .Dif.StdDev
+            Else
+                .Z = -1.7E+308
             End If
         End With
     End Sub

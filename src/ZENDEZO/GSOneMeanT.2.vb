@@ -485,7 +485,7 @@ Partial Public NotInheritable Class GSOneMeanT
             Call ChartHelpers.PollForCancel()
 
             For Option2 = 1 To Column5Index
-                Call RunSimulationStep()
+                Call CollectOneMeanStage(_looks, FirstStage, Column3Index, FactorTable(1).Var.VarNo, FactorLevels(Option2).Var.VarNo, 0)
             Next Option2
 
         Next FirstStage

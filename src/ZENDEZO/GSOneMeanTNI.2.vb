@@ -453,7 +453,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
 				' RunStageIteration runs once for each column within each stage. Both loop
 				' counters are fields, not locals.
 				For _minSampleCount = 1 To _gridColumns
-					RunStageIteration()
+					CollectOneMeanStage(_looks, _stageCount, _lineWidth, _timeFactors(1).Var.VarNo, _interactionFactors(_minSampleCount).Var.VarNo, 0)
 				Next
 			Next
 			_lookCount = _looks(0).NumStages

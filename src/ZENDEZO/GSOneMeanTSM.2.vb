@@ -484,7 +484,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 				ChartHelpers.PollForCancel()
 
 				For ProgressValue = 1 To GridStep
-					OptimalN()
+					CollectOneMeanStage(_looks, DecimalPlaces, ColumnIndex, InteractionFactors(1).Var.VarNo, ResponseFactors(ProgressValue).Var.VarNo, 0)
 				Next ProgressValue
 
 			Next DecimalPlaces

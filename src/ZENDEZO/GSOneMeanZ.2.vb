@@ -473,7 +473,7 @@ Partial Public NotInheritable Class GSOneMeanZ
             GlobalSettings.CurrentSheetFormat.ExtraRows = 100
             ChartHelpers.PollForCancel()
             For ResultIndex = 1 To FontSize
-                ProcessResult()
+                CollectOneMeanStage(_looks, MaxRows, SeriesCount, CovariateFactors(1).Var.VarNo, DerivedFactors(ResultIndex).Var.VarNo, MeanType.Sigma1(0))
             Next
         Next
 

@@ -803,7 +803,7 @@ Partial Public NotInheritable Class GSOneMeanZNI
                 ' Lets a cancel request take effect before this stage's iterations.
                 ChartHelpers.PollForCancel()
                 For Sequence = 1 To Bottom
-                    ProcessIteration()
+                    CollectOneMeanStage(Looks, Rows, Top, Levels(1).Var.VarNo, Groups(Sequence).Var.VarNo, _meanType.Sigma1(0))
                 Next
             Next
 

@@ -486,7 +486,7 @@ Namespace ZENDEZO
                 ChartHelpers.PollForCancel()
 
                 For ScatterSlope = 1 To RulerCount
-                    ComputeStageSample()
+                    CollectOneMeanStage(Looks, FirstRowIndex, MaxIterations, FactorLevels(1).Var.VarNo, SecondaryLevels(ScatterSlope).Var.VarNo, _meanType.Sigma1(0))
                 Next
             Next
 
