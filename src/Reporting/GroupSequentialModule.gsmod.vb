@@ -217,28 +217,15 @@ Partial Module GroupSequentialModule
                         Dim v As Object = ProcDataHelpers.GetSheetValue(dataValue)
                         If Not stageValue.IsMissing AndAlso Not dataValue.IsMissing AndAlso IsNumeric(s) AndAlso IsNumeric(v) _
                            AndAlso 1 <= CDbl(s) AndAlso CDbl(s) <= stage Then
-                            .M1.N += 1
-                            .X1(CInt(.M1.N)) = CDbl(v)
-                            .Look1(CInt(.M1.N)) = CInt(s)
-                            .M1.Mean += CDbl(v)
+                            AddStageValue(.M1, .X1, .Look1, CDbl(v), CInt(s))
                         End If
                     End If
                 Next row
             End If
             looks(0).N1In(stage) = .M1.N
 
-            .M1.SumSquares = 0
-            .M1.Var = 0
-            .M1.StdDev = 0
+            FinishStageMean(.M1, .X1)
             If .M1.N >= 1 Then
-                .M1.Mean = .M1.Mean / .M1.N
-                For i As Integer = 1 To CInt(.M1.N)
-                    .M1.SumSquares += (.X1(i) - .M1.Mean) ^ 2
-                Next i
-                If .M1.N >= 2 Then
-                    .M1.Var = .M1.SumSquares / (.M1.N - 1)
-                    .M1.StdDev = Math.Sqrt(.M1.Var)
-                End If
                 .Diff = .M1.Mean - looks(0).Mean2Design
                 .Dif.Mean = .Diff
             Else
@@ -262,6 +249,133 @@ Partial Module GroupSequentialModule
                 .Z = -1.7E+308
             End If
         End With
+    End Sub
+
+    ''' <summary>
+    ''' Reads one look of a two-group mean design from the sheet, as CollectOneMeanStage does for one
+    ''' sample: rows of break group groupOne go to M1, X1 and Look1, rows of groupTwo to M2, X2 and
+    ''' Look2, each row counting for look stage when its stage value lies between 1 and stage (and
+    ''' stage does not pass the largest stage of the two groups). Diff is mean 1 less mean 2; its
+    ''' standard error is sqrt(sigma1^2 / n1 + sigma2^2 / n2) with known sigmas (z test), else the
+    ''' separate-variance form with Welch degrees of freedom (tType 0) or the pooled form with
+    ''' n1 + n2 - 2. Z is Diff over the error, -1.7E+308 when it cannot be computed.
+    ''' </summary>
+    Friend Sub CollectTwoMeansStage(ByVal looks() As LookType, ByVal stage As Integer, ByVal rowCount As Integer,
+                                    ByVal stageVarNo As Integer, ByVal dataVarNo As Integer,
+                                    ByVal groupOne As Integer, ByVal groupTwo As Integer,
+                                    ByVal breakParms As Reporting2.BreakParmType, ByVal factors() As Factors.FactorType,
+                                    ByVal breakTable(,) As Object, ByVal sigma1 As Double, ByVal sigma2 As Double,
+                                    ByVal tType As Integer)
+        Dim stageValue As Values.ValueType
+        Dim dataValue As Values.ValueType
+        Dim maxStage As Double = 0
+        stageValue.VarNo = stageVarNo
+        stageValue.InternalType = ZENDEZO.Enums._InternalType.Numeric
+        dataValue.VarNo = dataVarNo
+        dataValue.InternalType = ZENDEZO.Enums._InternalType.Numeric
+
+        ' The first pass finds the largest stage of the two groups.
+        For row As Integer = 1 To rowCount
+            If row Mod 1000 = 1 Then ChartHelpers.PollForCancel()
+            If FilterEvaluator.CanShowRow(row, True) Then
+                Dim code As Integer = CellClassifier.ClassifyRowGroup(row, breakParms, factors, breakTable)
+                If code = groupOne Or code = groupTwo Then
+                    stageValue.Row = row
+                    Dim s As Object = ProcDataHelpers.GetSheetValue(stageValue)
+                    If Not stageValue.IsMissing AndAlso IsNumeric(s) AndAlso CDbl(s) > maxStage Then maxStage = CDbl(s)
+                End If
+            End If
+        Next row
+
+        With looks(stage)
+            ReDim .X1(rowCount), .X2(rowCount), .Look1(rowCount), .Look2(rowCount)
+            MultiGroupAnalysis.ResetMean(.M1)
+            MultiGroupAnalysis.ResetMean(.M2)
+            If stage <= maxStage Then
+                For row As Integer = 1 To rowCount
+                    If row Mod 1000 = 1 Then ChartHelpers.PollForCancel()
+                    If FilterEvaluator.CanShowRow(row, True) Then
+                        Dim code As Integer = CellClassifier.ClassifyRowGroup(row, breakParms, factors, breakTable)
+                        If code = groupOne Or code = groupTwo Then
+                            stageValue.Row = row
+                            dataValue.Row = row
+                            Dim s As Object = ProcDataHelpers.GetSheetValue(stageValue)
+                            Dim v As Object = ProcDataHelpers.GetSheetValue(dataValue)
+                            If Not stageValue.IsMissing AndAlso Not dataValue.IsMissing AndAlso IsNumeric(s) AndAlso IsNumeric(v) _
+                               AndAlso 1 <= CDbl(s) AndAlso CDbl(s) <= stage Then
+                                If code = groupOne Then
+                                    AddStageValue(.M1, .X1, .Look1, CDbl(v), CInt(s))
+                                Else
+                                    AddStageValue(.M2, .X2, .Look2, CDbl(v), CInt(s))
+                                End If
+                            End If
+                        End If
+                    End If
+                Next row
+            End If
+            looks(0).N1In(stage) = .M1.N
+            looks(0).N2In(stage) = .M2.N
+            FinishStageMean(.M1, .X1)
+            FinishStageMean(.M2, .X2)
+
+            If .M1.N >= 1 And .M2.N >= 1 Then
+                .Diff = .M1.Mean - .M2.Mean
+            Else
+                .Diff = -1.7E+308
+            End If
+            .Dif.Mean = .Diff
+            .Dif.Var = 0
+            If sigma1 > 0 And sigma2 > 0 Then
+                If .M1.N >= 1 And .M2.N >= 1 Then .Dif.Var = sigma1 * sigma1 / .M1.N + sigma2 * sigma2 / .M2.N
+            ElseIf tType = 0 Then
+                If .M1.N >= 2 And .M2.N >= 2 Then
+                    Dim v1 As Double = .M1.Var / .M1.N
+                    Dim v2 As Double = .M2.Var / .M2.N
+                    .Dif.Var = v1 + v2
+                    ' Welch-Satterthwaite: var1 4, n1 5, var2 9, n2 10 give 2.89 / 0.25 = 11.56.
+                    .dfData = (v1 + v2) ^ 2 / (v1 * v1 / (.M1.N - 1) + v2 * v2 / (.M2.N - 1))
+                End If
+            ElseIf .M1.N >= 2 And .M2.N >= 2 Then
+                .Dif.Var = ((.M1.N - 1) * .M1.Var + (.M2.N - 1) * .M2.Var) / (.M1.N + .M2.N - 2) * (1 / .M1.N + 1 / .M2.N)
+                .dfData = .M1.N + .M2.N - 2
+            End If
+            .Dif.StdDev = Math.Sqrt(.Dif.Var)
+            .SDdiff = .Dif.StdDev
+            If .SDdiff > 0 And .Diff <> -1.7E+308 Then
+                .Z = .Diff / .SDdiff
+            Else
+                .Z = -1.7E+308
+            End If
+        End With
+    End Sub
+
+    ''' <summary>Adds one value of the given stage to a group: the count, the running sum in Mean, the value and its stage.</summary>
+    Private Sub AddStageValue(ByRef m As MeanType, ByVal values() As Double, ByVal stages() As Integer, ByVal value As Double, ByVal stage As Integer)
+        m.N += 1
+        values(CInt(m.N)) = value
+        stages(CInt(m.N)) = stage
+        m.Mean += value
+    End Sub
+
+    ''' <summary>
+    ''' Turns a group's running sum into its mean and fills the sum of squares, the variance and the
+    ''' standard deviation (n - 1; 0 below two values) and the standard error of the mean.
+    ''' </summary>
+    Private Sub FinishStageMean(ByRef m As MeanType, ByVal values() As Double)
+        m.SumSquares = 0
+        m.Var = 0
+        m.StdDev = 0
+        m.SE = 0
+        If m.N < 1 Then Exit Sub
+        m.Mean = m.Mean / m.N
+        For i As Integer = 1 To CInt(m.N)
+            m.SumSquares += (values(i) - m.Mean) ^ 2
+        Next i
+        If m.N >= 2 Then
+            m.Var = m.SumSquares / (m.N - 1)
+            m.StdDev = Math.Sqrt(m.Var)
+            m.SE = m.StdDev / Math.Sqrt(m.N)
+        End If
     End Sub
 
     ''' <summary>Information of n Poisson counts at the given rate: n / rate.</summary>

@@ -469,7 +469,7 @@ Partial Public NotInheritable Class GSTwoMeans
             For IntSetting67 = 1 To IntSetting15
                 For ColumnCount = 1 To _breakParms.NumBreaks
                     For PageIndex = ColumnCount + 1 To _breakParms.NumBreaks
-                        ComputeBreakCombination()
+                        CollectTwoMeansStage(_looks, IntSetting01, IntSetting13, FactorsTertiary(1).Var.VarNo, FactorsQuaternary(IntSetting67).Var.VarNo, ColumnCount, PageIndex, _breakParms, FactorsPrimary, ResultGrid, MeanType.Sigma1(0), MeanType.Sigma2(0), MeanType.tType)
                     Next
                 Next
             Next

@@ -672,7 +672,7 @@ Namespace ZENDEZO
                     ' Loop through the Breaks
                     For _columnCount = 1 To _breakParams.NumBreaks
                         For _iterationCount = _columnCount + 1 To _breakParams.NumBreaks
-                            Call MainCreateForm()
+                            Call CollectTwoMeansStage(_looks, _widthValue, _sortOrder, _tertiaryFactors(1).Var.VarNo, _allFactors(_majorVersion).Var.VarNo, _columnCount, _iterationCount, _breakParams, _factorsList, _gridValues, _meanSettings.Sigma1(0), _meanSettings.Sigma2(0), _meanSettings.tType)
                         Next
                     Next
                 Next

@@ -531,7 +531,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
                 ' breaks give the pairs (1,2), (1,3) and (2,3).
                 For _columnCount = 1 To _breakParms.NumBreaks
                     For _decimalPlaces = _columnCount + 1 To _breakParms.NumBreaks
-                        ProcessBreakPair()
+                        CollectTwoMeansStage(_looks, _seedValue, _repeatIndex, _factorsTertiary(1).Var.VarNo, _factorsQuaternary(_countA).Var.VarNo, _columnCount, _decimalPlaces, _breakParms, _factorsPrimary, _resultGrid, _meanParams.Sigma1(0), _meanParams.Sigma2(0), _meanParams.tType)
                     Next
                 Next
             Next
