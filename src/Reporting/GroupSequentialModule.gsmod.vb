@@ -173,27 +173,63 @@ Partial Module GroupSequentialModule
     End Sub
 
     ''' <summary>
-    ''' Reads one look of a one-sample mean design from the sheet. A row counts for look stage when
-    ''' its stage value (column stageVarNo) lies between 1 and stage, so the looks are cumulative,
-    ''' and only while stage does not pass the largest stage in the data. The values of column
-    ''' dataVarNo go to looks(stage).X1 with their stages in Look1; M1 gets N, mean, sum of squares,
-    ''' variance and standard deviation (n - 1), looks(0).N1In(stage) the count. Diff is the mean less
-    ''' the mean under H0 (looks(0).Mean2Design), Dif.StdDev its standard error: knownSigma / sqrt(n)
-    ''' when a known sigma is given (z test), else SD / sqrt(n) with dfData = n - 1 (t test); Z is
-    ''' Diff over that error, -1.7E+308 when it cannot be computed. Example: n 16, mean 5.5, H0 5,
-    ''' SD 2 gives a standard error of 0.5 and Z = 1.
+    ''' Reads one look of a one-sample mean design from the sheet: the values of column dataVarNo
+    ''' (see ReadOneSampleStage). Diff is the mean less the mean under H0 (looks(0).Mean2Design),
+    ''' Dif.StdDev its standard error: knownSigma / sqrt(n) when a known sigma is given (z test),
+    ''' else SD / sqrt(n) with dfData = n - 1 (t test); Z is Diff over that error, -1.7E+308 when it
+    ''' cannot be computed. Example: n 16, mean 5.5, H0 5, SD 2 give an error of 0.5 and Z = 1.
     ''' </summary>
     Friend Sub CollectOneMeanStage(ByVal looks() As LookType, ByVal stage As Integer, ByVal rowCount As Integer,
                                    ByVal stageVarNo As Integer, ByVal dataVarNo As Integer, ByVal knownSigma As Double)
-        Dim stageValue As Values.ValueType
         Dim dataValue As Values.ValueType
+        dataValue.VarNo = dataVarNo
+        dataValue.InternalType = ZENDEZO.Enums._InternalType.Numeric
+        ReadOneSampleStage(looks, stage, rowCount, stageVarNo,
+                           Function(row As Integer)
+                               dataValue.Row = row
+                               Dim v As Object = ProcDataHelpers.GetSheetValue(dataValue)
+                               If dataValue.IsMissing OrElse Not IsNumeric(v) Then Return Nothing
+                               Return CDbl(v)
+                           End Function)
+        FinishOneSampleStage(looks, stage, knownSigma)
+    End Sub
+
+    ''' <summary>
+    ''' Reads one look of a one-sample proportion design: each row is an outcome of 0 or 1 by its
+    ''' level in the response breaks (level levelZero gives 0, level levelOne gives 1, other rows do
+    ''' not count), so M1.Mean is the observed proportion. The standard error is taken under H0,
+    ''' sqrt(p0 (1 - p0) / n) with p0 = looks(0).Mean2Design, and Z = (p - p0) over it. Example:
+    ''' 60 of 100 against p0 0.5 gives an error of 0.05 and Z = 2.
+    ''' </summary>
+    Friend Sub CollectOnePropStage(ByVal looks() As LookType, ByVal stage As Integer, ByVal rowCount As Integer,
+                                   ByVal stageVarNo As Integer, ByVal breakParms As Reporting2.BreakParmType,
+                                   ByVal factors() As Factors.FactorType, ByVal breakTable(,) As Object,
+                                   ByVal levelZero As Integer, ByVal levelOne As Integer)
+        ReadOneSampleStage(looks, stage, rowCount, stageVarNo,
+                           Function(row As Integer)
+                               Dim code As Integer = CellClassifier.ClassifyRowGroup(row, breakParms, factors, breakTable)
+                               If code = levelZero Then Return 0.0
+                               If code = levelOne Then Return 1.0
+                               Return Nothing
+                           End Function)
+        Dim p0 As Double = looks(0).Mean2Design
+        FinishOneSampleStage(looks, stage, If(p0 > 0 And p0 < 1, Math.Sqrt(p0 * (1 - p0)), 0))
+    End Sub
+
+    ''' <summary>
+    ''' The row pass of the one-sample readers. A row counts for look stage when its stage value
+    ''' (column stageVarNo) lies between 1 and stage, so the looks are cumulative, and only while
+    ''' stage does not pass the largest stage in the data; rowValue gives the row's value, or
+    ''' Nothing when the row does not count. The values go to looks(stage).X1 with their stages in
+    ''' Look1, their count and sum to M1, the count to looks(0).N1In(stage).
+    ''' </summary>
+    Private Sub ReadOneSampleStage(ByVal looks() As LookType, ByVal stage As Integer, ByVal rowCount As Integer,
+                                   ByVal stageVarNo As Integer, ByVal rowValue As Func(Of Integer, Double?))
+        Dim stageValue As Values.ValueType
         Dim maxStage As Double = 0
         stageValue.VarNo = stageVarNo
         stageValue.InternalType = ZENDEZO.Enums._InternalType.Numeric
-        dataValue.VarNo = dataVarNo
-        dataValue.InternalType = ZENDEZO.Enums._InternalType.Numeric
 
-        ' The first pass finds the largest stage in the data.
         For row As Integer = 1 To rowCount
             If row Mod 1000 = 1 Then ChartHelpers.PollForCancel()
             If FilterEvaluator.CanShowRow(row, True) Then
@@ -212,27 +248,32 @@ Partial Module GroupSequentialModule
                     If row Mod 1000 = 1 Then ChartHelpers.PollForCancel()
                     If FilterEvaluator.CanShowRow(row, True) Then
                         stageValue.Row = row
-                        dataValue.Row = row
                         Dim s As Object = ProcDataHelpers.GetSheetValue(stageValue)
-                        Dim v As Object = ProcDataHelpers.GetSheetValue(dataValue)
-                        If Not stageValue.IsMissing AndAlso Not dataValue.IsMissing AndAlso IsNumeric(s) AndAlso IsNumeric(v) _
-                           AndAlso 1 <= CDbl(s) AndAlso CDbl(s) <= stage Then
-                            AddStageValue(.M1, .X1, .Look1, CDbl(v), CInt(s))
+                        If Not stageValue.IsMissing AndAlso IsNumeric(s) AndAlso 1 <= CDbl(s) AndAlso CDbl(s) <= stage Then
+                            Dim v As Double? = rowValue(row)
+                            If v.HasValue Then AddStageValue(.M1, .X1, .Look1, v.Value, CInt(s))
                         End If
                     End If
                 Next row
             End If
-            looks(0).N1In(stage) = .M1.N
+        End With
+        looks(0).N1In(stage) = looks(stage).M1.N
+    End Sub
 
+    ''' <summary>
+    ''' The statistics of a one-sample look: mean, SD and standard error of M1, the difference from
+    ''' the mean under H0 (looks(0).Mean2Design), its standard error (knownSigma / sqrt(n) when
+    ''' knownSigma is positive, else SD / sqrt(n) with dfData = n - 1) and Z.
+    ''' </summary>
+    Private Sub FinishOneSampleStage(ByVal looks() As LookType, ByVal stage As Integer, ByVal knownSigma As Double)
+        With looks(stage)
             FinishStageMean(.M1, .X1)
             If .M1.N >= 1 Then
                 .Diff = .M1.Mean - looks(0).Mean2Design
-                .Dif.Mean = .Diff
             Else
                 .Diff = -1.7E+308
-                .Dif.Mean = -1.7E+308
             End If
-
+            .Dif.Mean = .Diff
             .Dif.StdDev = 0
             If knownSigma > 0 AndAlso .M1.N >= 1 Then
                 .Dif.StdDev = knownSigma / Math.Sqrt(.M1.N)
@@ -243,7 +284,7 @@ Partial Module GroupSequentialModule
             .M1.SE = .Dif.StdDev
             .Dif.Var = .Dif.StdDev * .Dif.StdDev
             .SDdiff = .Dif.StdDev
-            If .Dif.StdDev > 0 Then
+            If .Dif.StdDev > 0 And .Diff <> -1.7E+308 Then
                 .Z = .Diff / .Dif.StdDev
             Else
                 .Z = -1.7E+308

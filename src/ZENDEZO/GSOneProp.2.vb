@@ -484,7 +484,7 @@ Partial Public NotInheritable Class GSOneProp
 				For ThresholdIndex = 1 To MarginRight
 					SecondaryRowCount = 1
 					SecondaryColumnCount = 2
-					SecChartRpt()
+					CollectOnePropStage(_looks, MinimumSubjects, MarginLeft, LookupFactors(1).Var.VarNo, SecondaryBreakParameter, SecondaryFactors, SecondaryFactorTable, SecondaryRowCount, SecondaryColumnCount)
 				Next
 			Next
 

@@ -578,7 +578,7 @@ Namespace ZENDEZO
 				For Iteration = 1 To Total
 					DecimalPlaces = 1
 					Precision = 2
-					ProcessFactorLevel()
+					CollectOnePropStage(_looks, MinValue, SortOrder, ResponseFactors(1).Var.VarNo, SecondBreakParameters, SecondFactors, SecondGridData, DecimalPlaces, Precision)
 				Next
 			Next
 

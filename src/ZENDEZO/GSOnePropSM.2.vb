@@ -491,7 +491,7 @@ Partial Public NotInheritable Class GSOnePropSM
             For Priority = 1 To EndIndex
                 LineCount = 1
                 PrintWidth = 2
-                ProcessFactorLevel()
+                CollectOnePropStage(_looks, ColumnWidth, MaxItems, OutcomeFactors(1).Var.VarNo, BreakParameterList, FactorList, OutputGrid, LineCount, PrintWidth)
             Next
         Next
 
