@@ -197,46 +197,90 @@ Partial Module GroupSequentialModule
     ''' <summary>
     ''' Reads one look of a one-sample proportion design: each row is an outcome of 0 or 1 by its
     ''' level in the response breaks (level levelZero gives 0, level levelOne gives 1, other rows do
-    ''' not count), so M1.Mean is the observed proportion. The standard error is taken under H0,
-    ''' sqrt(p0 (1 - p0) / n) with p0 = looks(0).Mean2Design, and Z = (p - p0) over it. Example:
-    ''' 60 of 100 against p0 0.5 gives an error of 0.05 and Z = 2.
+    ''' not count), repeated by the row's frequency (column freqVarNo when it is positive, rounded,
+    ''' at least 1), so M1.Mean is the observed proportion. Zero counts follow meanType.ZeroMethod
+    ''' (1 replaces a zero count of successes or failures by ZeroValue, 2 adds ZeroValue to both).
+    ''' The standard error is sqrt(p (1 - p) / n) with p the observed proportion when
+    ''' meanType.VarEstType is not 0, else p0 = looks(0).Mean2Design; Z = (p - p0) over it.
+    ''' Example: 60 of 100 against p0 0.5 gives an error of 0.049 and Z = 2.04.
     ''' </summary>
     Friend Sub CollectOnePropStage(ByVal looks() As LookType, ByVal stage As Integer, ByVal rowCount As Integer,
                                    ByVal stageVarNo As Integer, ByVal breakParms As Reporting2.BreakParmType,
                                    ByVal factors() As Factors.FactorType, ByVal breakTable(,) As Object,
-                                   ByVal levelZero As Integer, ByVal levelOne As Integer)
+                                   ByVal levelZero As Integer, ByVal levelOne As Integer,
+                                   ByVal freqVarNo As Integer, ByVal meanType As GSMeanType)
+        Dim freqValue As Values.ValueType
+        freqValue.VarNo = freqVarNo
+        freqValue.InternalType = ZENDEZO.Enums._InternalType.Numeric
         ReadOneSampleStage(looks, stage, rowCount, stageVarNo,
                            Function(row As Integer)
                                Dim code As Integer = CellClassifier.ClassifyRowGroup(row, breakParms, factors, breakTable)
                                If code = levelZero Then Return 0.0
                                If code = levelOne Then Return 1.0
                                Return Nothing
+                           End Function,
+                           Function(row As Integer)
+                               If freqVarNo <= 0 Then Return 1
+                               freqValue.Row = row
+                               Dim f As Object = ProcDataHelpers.GetSheetValue(freqValue)
+                               If freqValue.IsMissing OrElse Not IsNumeric(f) OrElse CDbl(f) < 1 Then Return 1
+                               Return CInt(PowerPlotHelper.RoundHalfAway(CDbl(f)))
                            End Function)
-        Dim p0 As Double = looks(0).Mean2Design
-        FinishOneSampleStage(looks, stage, If(p0 > 0 And p0 < 1, Math.Sqrt(p0 * (1 - p0)), 0))
+
+        With looks(stage)
+            Dim successes As Double = .M1.Mean
+            Dim failures As Double = .M1.N - successes
+            Select Case meanType.ZeroMethod
+                Case 1
+                    If successes = 0 Then successes = meanType.ZeroValue
+                    If failures = 0 Then failures = meanType.ZeroValue
+                Case 2
+                    successes += meanType.ZeroValue
+                    failures += meanType.ZeroValue
+            End Select
+            FinishStageMean(.M1, .X1)
+            Dim n As Double = successes + failures
+            Dim p0 As Double = looks(0).Mean2Design
+            .Diff = -1.7E+308
+            .Dif.StdDev = 0
+            If n > 0 And .M1.N >= 1 Then
+                Dim p As Double = successes / n
+                .M1.Mean = p
+                .Diff = p - p0
+                Dim pVar As Double = If(meanType.VarEstType <> 0, p, p0)
+                If pVar > 0 And pVar < 1 Then .Dif.StdDev = Math.Sqrt(pVar * (1 - pVar) / n)
+            End If
+            SetLookZ(looks(stage))
+        End With
     End Sub
 
     ''' <summary>
     ''' The row pass of the one-sample readers. A row counts for look stage when its stage value
     ''' (column stageVarNo) lies between 1 and stage, so the looks are cumulative, and only while
-    ''' stage does not pass the largest stage in the data; rowValue gives the row's value, or
-    ''' Nothing when the row does not count. The values go to looks(stage).X1 with their stages in
-    ''' Look1, their count and sum to M1, the count to looks(0).N1In(stage).
+    ''' stage does not pass the largest stage among the rows that count; rowValue gives the row's
+    ''' value, or Nothing when the row does not count, rowWeight (when given) how many times it
+    ''' counts. The values go to looks(stage).X1 with their stages in Look1, their count and sum to
+    ''' M1, the count to looks(0).N1In(stage).
     ''' </summary>
     Private Sub ReadOneSampleStage(ByVal looks() As LookType, ByVal stage As Integer, ByVal rowCount As Integer,
-                                   ByVal stageVarNo As Integer, ByVal rowValue As Func(Of Integer, Double?))
+                                   ByVal stageVarNo As Integer, ByVal rowValue As Func(Of Integer, Double?),
+                                   Optional ByVal rowWeight As Func(Of Integer, Integer) = Nothing)
         Dim stageValue As Values.ValueType
         Dim maxStage As Double = 0
         stageValue.VarNo = stageVarNo
         stageValue.InternalType = ZENDEZO.Enums._InternalType.Numeric
+        Dim rowStage = Function(row As Integer) As Double
+                           If Not FilterEvaluator.CanShowRow(row, True) Then Return 0
+                           stageValue.Row = row
+                           Dim s As Object = ProcDataHelpers.GetSheetValue(stageValue)
+                           If stageValue.IsMissing OrElse Not IsNumeric(s) Then Return 0
+                           Return CDbl(s)
+                       End Function
 
         For row As Integer = 1 To rowCount
             If row Mod 1000 = 1 Then ChartHelpers.PollForCancel()
-            If FilterEvaluator.CanShowRow(row, True) Then
-                stageValue.Row = row
-                Dim s As Object = ProcDataHelpers.GetSheetValue(stageValue)
-                If Not stageValue.IsMissing AndAlso IsNumeric(s) AndAlso CDbl(s) > maxStage Then maxStage = CDbl(s)
-            End If
+            Dim s As Double = rowStage(row)
+            If s > maxStage AndAlso rowValue(row).HasValue Then maxStage = s
         Next row
 
         With looks(stage)
@@ -246,12 +290,18 @@ Partial Module GroupSequentialModule
             If stage <= maxStage Then
                 For row As Integer = 1 To rowCount
                     If row Mod 1000 = 1 Then ChartHelpers.PollForCancel()
-                    If FilterEvaluator.CanShowRow(row, True) Then
-                        stageValue.Row = row
-                        Dim s As Object = ProcDataHelpers.GetSheetValue(stageValue)
-                        If Not stageValue.IsMissing AndAlso IsNumeric(s) AndAlso 1 <= CDbl(s) AndAlso CDbl(s) <= stage Then
-                            Dim v As Double? = rowValue(row)
-                            If v.HasValue Then AddStageValue(.M1, .X1, .Look1, v.Value, CInt(s))
+                    Dim s As Double = rowStage(row)
+                    If 1 <= s AndAlso s <= stage Then
+                        Dim v As Double? = rowValue(row)
+                        If v.HasValue Then
+                            Dim copies As Integer = If(rowWeight Is Nothing, 1, rowWeight(row))
+                            For c As Integer = 1 To copies
+                                If .M1.N + 1 > UBound(.X1) Then
+                                    ReDim Preserve .X1(2 * UBound(.X1) + 1)
+                                    ReDim Preserve .Look1(UBound(.X1))
+                                End If
+                                AddStageValue(.M1, .X1, .Look1, v.Value, CInt(s))
+                            Next c
                         End If
                     End If
                 Next row
@@ -273,7 +323,6 @@ Partial Module GroupSequentialModule
             Else
                 .Diff = -1.7E+308
             End If
-            .Dif.Mean = .Diff
             .Dif.StdDev = 0
             If knownSigma > 0 AndAlso .M1.N >= 1 Then
                 .Dif.StdDev = knownSigma / Math.Sqrt(.M1.N)
@@ -282,6 +331,14 @@ Partial Module GroupSequentialModule
                 .dfData = .M1.N - 1
             End If
             .M1.SE = .Dif.StdDev
+            SetLookZ(looks(stage))
+        End With
+    End Sub
+
+    ''' <summary>Dif.Var, SDdiff and Z of a look from its Diff and Dif.StdDev; Z is -1.7E+308 when either is missing.</summary>
+    Private Sub SetLookZ(ByRef look As LookType)
+        With look
+            .Dif.Mean = .Diff
             .Dif.Var = .Dif.StdDev * .Dif.StdDev
             .SDdiff = .Dif.StdDev
             If .Dif.StdDev > 0 And .Diff <> -1.7E+308 Then

@@ -484,7 +484,7 @@ Partial Public NotInheritable Class GSOneProp
 				For ThresholdIndex = 1 To MarginRight
 					SecondaryRowCount = 1
 					SecondaryColumnCount = 2
-					CollectOnePropStage(_looks, MinimumSubjects, MarginLeft, LookupFactors(1).Var.VarNo, SecondaryBreakParameter, SecondaryFactors, SecondaryFactorTable, SecondaryRowCount, SecondaryColumnCount)
+					CollectOnePropStage(_looks, MinimumSubjects, MarginLeft, LookupFactors(1).Var.VarNo, SecondaryBreakParameter, SecondaryFactors, SecondaryFactorTable, SecondaryRowCount, SecondaryColumnCount, If(DecimalPlaces = 1, TreatmentFactors(1).Var.VarNo, 0), GroupMeanSettings)
 				Next
 			Next
 

@@ -578,7 +578,7 @@ Namespace ZENDEZO
 				For Iteration = 1 To Total
 					DecimalPlaces = 1
 					Precision = 2
-					CollectOnePropStage(_looks, MinValue, SortOrder, ResponseFactors(1).Var.VarNo, SecondBreakParameters, SecondFactors, SecondGridData, DecimalPlaces, Precision)
+					CollectOnePropStage(_looks, MinValue, SortOrder, ResponseFactors(1).Var.VarNo, SecondBreakParameters, SecondFactors, SecondGridData, DecimalPlaces, Precision, If(ColumnIndex = 1, TreatmentFactors(1).Var.VarNo, 0), _meanType)
 				Next
 			Next
 

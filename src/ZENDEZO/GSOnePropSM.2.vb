@@ -491,7 +491,7 @@ Partial Public NotInheritable Class GSOnePropSM
             For Priority = 1 To EndIndex
                 LineCount = 1
                 PrintWidth = 2
-                CollectOnePropStage(_looks, ColumnWidth, MaxItems, OutcomeFactors(1).Var.VarNo, BreakParameterList, FactorList, OutputGrid, LineCount, PrintWidth)
+                CollectOnePropStage(_looks, ColumnWidth, MaxItems, OutcomeFactors(1).Var.VarNo, BreakParameterList, FactorList, OutputGrid, LineCount, PrintWidth, If(SymbolCount = 1, TreatmentFactors(1).Var.VarNo, 0), MeanSpec)
             Next
         Next
 
