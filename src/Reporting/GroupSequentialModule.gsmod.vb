@@ -173,14 +173,15 @@ Partial Module GroupSequentialModule
     End Sub
 
     ''' <summary>
-    ''' Reads one look of a one-sample mean design from the sheet: the values of column dataVarNo
-    ''' (see ReadOneSampleStage). Diff is the mean less the mean under H0 (looks(0).Mean2Design),
+    ''' Reads one look of a one-sample mean design from the sheet: the values of column dataVarNo,
+    ''' each repeated by its frequency when freqVarNo is given (see ReadOneSampleStage, RowFrequency). Diff is the mean less the mean under H0 (looks(0).Mean2Design),
     ''' Dif.StdDev its standard error: knownSigma / sqrt(n) when a known sigma is given (z test),
     ''' else SD / sqrt(n) with dfData = n - 1 (t test); Z is Diff over that error, -1.7E+308 when it
     ''' cannot be computed. Example: n 16, mean 5.5, H0 5, SD 2 give an error of 0.5 and Z = 1.
     ''' </summary>
     Friend Sub CollectOneMeanStage(ByVal looks() As LookType, ByVal stage As Integer, ByVal rowCount As Integer,
-                                   ByVal stageVarNo As Integer, ByVal dataVarNo As Integer, ByVal knownSigma As Double)
+                                   ByVal stageVarNo As Integer, ByVal dataVarNo As Integer, ByVal knownSigma As Double,
+                                   Optional ByVal freqVarNo As Integer = 0)
         Dim dataValue As Values.ValueType
         dataValue.VarNo = dataVarNo
         dataValue.InternalType = ZENDEZO.Enums._InternalType.Numeric
@@ -190,7 +191,7 @@ Partial Module GroupSequentialModule
                                Dim v As Object = ProcDataHelpers.GetSheetValue(dataValue)
                                If dataValue.IsMissing OrElse Not IsNumeric(v) Then Return Nothing
                                Return CDbl(v)
-                           End Function)
+                           End Function, RowFrequency(freqVarNo))
         FinishOneSampleStage(looks, stage, knownSigma)
     End Sub
 
@@ -209,23 +210,13 @@ Partial Module GroupSequentialModule
                                    ByVal factors() As Factors.FactorType, ByVal breakTable(,) As Object,
                                    ByVal levelZero As Integer, ByVal levelOne As Integer,
                                    ByVal freqVarNo As Integer, ByVal meanType As GSMeanType)
-        Dim freqValue As Values.ValueType
-        freqValue.VarNo = freqVarNo
-        freqValue.InternalType = ZENDEZO.Enums._InternalType.Numeric
         ReadOneSampleStage(looks, stage, rowCount, stageVarNo,
                            Function(row As Integer)
                                Dim code As Integer = CellClassifier.ClassifyRowGroup(row, breakParms, factors, breakTable)
                                If code = levelZero Then Return 0.0
                                If code = levelOne Then Return 1.0
                                Return Nothing
-                           End Function,
-                           Function(row As Integer)
-                               If freqVarNo <= 0 Then Return 1
-                               freqValue.Row = row
-                               Dim f As Object = ProcDataHelpers.GetSheetValue(freqValue)
-                               If freqValue.IsMissing OrElse Not IsNumeric(f) OrElse CDbl(f) < 1 Then Return 1
-                               Return CInt(PowerPlotHelper.RoundHalfAway(CDbl(f)))
-                           End Function)
+                           End Function, RowFrequency(freqVarNo))
 
         With looks(stage)
             Dim successes As Double = .M1.Mean
@@ -253,6 +244,23 @@ Partial Module GroupSequentialModule
             SetLookZ(looks(stage))
         End With
     End Sub
+
+    ''' <summary>
+    ''' How many times a row counts: the value of column freqVarNo rounded, 1 when it is below 1 or
+    ''' missing, and 1 for every row when freqVarNo is 0 (no frequency variable).
+    ''' </summary>
+    Private Function RowFrequency(ByVal freqVarNo As Integer) As Func(Of Integer, Integer)
+        If freqVarNo <= 0 Then Return Nothing
+        Dim freqValue As Values.ValueType
+        freqValue.VarNo = freqVarNo
+        freqValue.InternalType = ZENDEZO.Enums._InternalType.Numeric
+        Return Function(row As Integer)
+                   freqValue.Row = row
+                   Dim f As Object = ProcDataHelpers.GetSheetValue(freqValue)
+                   If freqValue.IsMissing OrElse Not IsNumeric(f) OrElse CDbl(f) < 1 Then Return 1
+                   Return CInt(PowerPlotHelper.RoundHalfAway(CDbl(f)))
+               End Function
+    End Function
 
     ''' <summary>
     ''' The row pass of the one-sample readers. A row counts for look stage when its stage value

@@ -492,7 +492,7 @@ Namespace ZENDEZO
                 GlobalSettings.CurrentSheetFormat.ExtraRows = 100
                 Call ChartHelpers.PollForCancel()
                 For Rank = 1 To PageCount
-                    Call ReportProgress()
+                    Call CollectOneMeanStage(Looks, ColumnIndex, StartColumn, InteractionFactors(1).Var.VarNo, AllFactors(Rank).Var.VarNo, Math.Sqrt(Looks(0).Sig2K(0)), If(DecimalPlaces = 1, ReferenceFactors(1).Var.VarNo, 0))
                 Next
             Next
 

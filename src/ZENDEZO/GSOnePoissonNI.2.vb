@@ -552,7 +552,7 @@ Partial Public NotInheritable Class GSOnePoissonNI
 			' This polls for a cancel request once per stage, before the section data loads.
 			ChartHelpers.PollForCancel()
 			For Sign = 1 To SectionCount
-				LoadStageData()
+				CollectOneMeanStage(_looks, FirstIndex, TickCount, ReportFactors(1).Var.VarNo, ExtraFactorList(Sign).Var.VarNo, Math.Sqrt(_looks(0).Sig2K(0)), If(ValueCount = 1, ExtraFactors(1).Var.VarNo, 0))
 			Next Sign
 		Next FirstIndex
 

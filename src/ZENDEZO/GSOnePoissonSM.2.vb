@@ -556,7 +556,7 @@ Partial Public NotInheritable Class GSOnePoissonSM
                 ChartHelpers.PollForCancel()
 
                 For _weightIndex = 1 To _pageHeight
-                    ComputeStageProbabilities()
+                    CollectOneMeanStage(_lookTypes, _sampleSize, _batchSize, _interactionFactors(1).Var.VarNo, _randomFactors(_weightIndex).Var.VarNo, Math.Sqrt(_lookTypes(0).Sig2K(0)), If(_groupCount = 1, _factorList(1).Var.VarNo, 0))
                 Next
 
             Next
