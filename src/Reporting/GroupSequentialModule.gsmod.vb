@@ -304,10 +304,6 @@ Partial Module GroupSequentialModule
                         If v.HasValue Then
                             Dim copies As Integer = If(rowWeight Is Nothing, 1, rowWeight(row))
                             For c As Integer = 1 To copies
-                                If .M1.N + 1 > UBound(.X1) Then
-                                    ReDim Preserve .X1(2 * UBound(.X1) + 1)
-                                    ReDim Preserve .Look1(UBound(.X1))
-                                End If
                                 AddStageValue(.M1, .X1, .Look1, v.Value, CInt(s))
                             Next c
                         End If
@@ -358,13 +354,11 @@ Partial Module GroupSequentialModule
     End Sub
 
     ''' <summary>
-    ''' Reads one look of a two-group mean design from the sheet, as CollectOneMeanStage does for one
-    ''' sample: rows of break group groupOne go to M1, X1 and Look1, rows of groupTwo to M2, X2 and
-    ''' Look2, each row counting for look stage when its stage value lies between 1 and stage (and
-    ''' stage does not pass the largest stage of the two groups). Diff is mean 1 less mean 2; its
-    ''' standard error is sqrt(sigma1^2 / n1 + sigma2^2 / n2) with known sigmas (z test), else the
-    ''' separate-variance form with Welch degrees of freedom (tType 0) or the pooled form with
-    ''' n1 + n2 - 2. Z is Diff over the error, -1.7E+308 when it cannot be computed.
+    ''' Reads one look of a two-group mean design from the sheet (see ReadTwoGroupStage): the values
+    ''' of column dataVarNo in break groups groupOne (M1) and groupTwo (M2). Diff is mean 1 less
+    ''' mean 2; its standard error is sqrt(sigma1^2 / n1 + sigma2^2 / n2) with known sigmas (z test),
+    ''' else the separate-variance form with Welch degrees of freedom (tType 0) or the pooled form
+    ''' with n1 + n2 - 2. Z is Diff over the error, -1.7E+308 when it cannot be computed.
     ''' </summary>
     Friend Sub CollectTwoMeansStage(ByVal looks() As LookType, ByVal stage As Integer, ByVal rowCount As Integer,
                                     ByVal stageVarNo As Integer, ByVal dataVarNo As Integer,
@@ -372,9 +366,63 @@ Partial Module GroupSequentialModule
                                     ByVal breakParms As Reporting2.BreakParmType, ByVal factors() As Factors.FactorType,
                                     ByVal breakTable(,) As Object, ByVal sigma1 As Double, ByVal sigma2 As Double,
                                     ByVal tType As Integer)
+        ReadTwoGroupStage(looks, stage, rowCount, stageVarNo, dataVarNo, groupOne, groupTwo, breakParms, factors, breakTable, 0)
+        With looks(stage)
+            .Dif.StdDev = 0
+            If sigma1 > 0 And sigma2 > 0 Then
+                If .M1.N >= 1 And .M2.N >= 1 Then .Dif.StdDev = Math.Sqrt(sigma1 * sigma1 / .M1.N + sigma2 * sigma2 / .M2.N)
+            ElseIf .M1.N >= 2 And .M2.N >= 2 Then
+                If tType = 0 Then
+                    Dim v1 As Double = .M1.Var / .M1.N
+                    Dim v2 As Double = .M2.Var / .M2.N
+                    .Dif.StdDev = Math.Sqrt(v1 + v2)
+                    ' Welch-Satterthwaite: var1 4, n1 5, var2 9, n2 10 give 2.89 / 0.25 = 11.56.
+                    .dfData = (v1 + v2) ^ 2 / (v1 * v1 / (.M1.N - 1) + v2 * v2 / (.M2.N - 1))
+                Else
+                    .Dif.StdDev = Math.Sqrt(((.M1.N - 1) * .M1.Var + (.M2.N - 1) * .M2.Var) / (.M1.N + .M2.N - 2) * (1 / .M1.N + 1 / .M2.N))
+                    .dfData = .M1.N + .M2.N - 2
+                End If
+            End If
+            SetLookZ(looks(stage))
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Reads one look of a two-group Poisson design (see ReadTwoGroupStage): the counts of column
+    ''' dataVarNo in break groups groupOne (M1) and groupTwo (M2), each row repeated by its frequency
+    ''' when freqVarNo is given. The means are the two rates; the difference has the Poisson error
+    ''' sqrt(rate1 / n1 + rate2 / n2), as the procedures' simulations compute it.
+    ''' </summary>
+    Friend Sub CollectTwoPoissonsStage(ByVal looks() As LookType, ByVal stage As Integer, ByVal rowCount As Integer,
+                                       ByVal stageVarNo As Integer, ByVal dataVarNo As Integer,
+                                       ByVal groupOne As Integer, ByVal groupTwo As Integer,
+                                       ByVal breakParms As Reporting2.BreakParmType, ByVal factors() As Factors.FactorType,
+                                       ByVal breakTable(,) As Object, ByVal freqVarNo As Integer)
+        ReadTwoGroupStage(looks, stage, rowCount, stageVarNo, dataVarNo, groupOne, groupTwo, breakParms, factors, breakTable, freqVarNo)
+        With looks(stage)
+            .Dif.StdDev = 0
+            If .M1.N >= 1 And .M2.N >= 1 Then .Dif.StdDev = Math.Sqrt(Math.Max(.M1.Mean, 0) / .M1.N + Math.Max(.M2.Mean, 0) / .M2.N)
+            SetLookZ(looks(stage))
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' The row pass of the two-group readers. A row of break group groupOne or groupTwo counts for
+    ''' look stage when its stage value (column stageVarNo) lies between 1 and stage and stage does
+    ''' not pass the largest stage of the two groups; its value (column dataVarNo), repeated by the
+    ''' row frequency (RowFrequency), goes to M1, X1 and Look1 or M2, X2 and Look2. The counts go to
+    ''' looks(0).N1In and N2In; the means, variances and SDs are finished (FinishStageMean) and Diff
+    ''' is mean 1 less mean 2 (-1.7E+308 when a group is empty).
+    ''' </summary>
+    Private Sub ReadTwoGroupStage(ByVal looks() As LookType, ByVal stage As Integer, ByVal rowCount As Integer,
+                                  ByVal stageVarNo As Integer, ByVal dataVarNo As Integer,
+                                  ByVal groupOne As Integer, ByVal groupTwo As Integer,
+                                  ByVal breakParms As Reporting2.BreakParmType, ByVal factors() As Factors.FactorType,
+                                  ByVal breakTable(,) As Object, ByVal freqVarNo As Integer)
         Dim stageValue As Values.ValueType
         Dim dataValue As Values.ValueType
         Dim maxStage As Double = 0
+        Dim weight As Func(Of Integer, Integer) = RowFrequency(freqVarNo)
         stageValue.VarNo = stageVarNo
         stageValue.InternalType = ZENDEZO.Enums._InternalType.Numeric
         dataValue.VarNo = dataVarNo
@@ -409,11 +457,14 @@ Partial Module GroupSequentialModule
                             Dim v As Object = ProcDataHelpers.GetSheetValue(dataValue)
                             If Not stageValue.IsMissing AndAlso Not dataValue.IsMissing AndAlso IsNumeric(s) AndAlso IsNumeric(v) _
                                AndAlso 1 <= CDbl(s) AndAlso CDbl(s) <= stage Then
-                                If code = groupOne Then
-                                    AddStageValue(.M1, .X1, .Look1, CDbl(v), CInt(s))
-                                Else
-                                    AddStageValue(.M2, .X2, .Look2, CDbl(v), CInt(s))
-                                End If
+                                Dim copies As Integer = If(weight Is Nothing, 1, weight(row))
+                                For c As Integer = 1 To copies
+                                    If code = groupOne Then
+                                        AddStageValue(.M1, .X1, .Look1, CDbl(v), CInt(s))
+                                    Else
+                                        AddStageValue(.M2, .X2, .Look2, CDbl(v), CInt(s))
+                                    End If
+                                Next c
                             End If
                         End If
                     End If
@@ -423,40 +474,23 @@ Partial Module GroupSequentialModule
             looks(0).N2In(stage) = .M2.N
             FinishStageMean(.M1, .X1)
             FinishStageMean(.M2, .X2)
-
             If .M1.N >= 1 And .M2.N >= 1 Then
                 .Diff = .M1.Mean - .M2.Mean
             Else
                 .Diff = -1.7E+308
             End If
-            .Dif.Mean = .Diff
-            .Dif.Var = 0
-            If sigma1 > 0 And sigma2 > 0 Then
-                If .M1.N >= 1 And .M2.N >= 1 Then .Dif.Var = sigma1 * sigma1 / .M1.N + sigma2 * sigma2 / .M2.N
-            ElseIf tType = 0 Then
-                If .M1.N >= 2 And .M2.N >= 2 Then
-                    Dim v1 As Double = .M1.Var / .M1.N
-                    Dim v2 As Double = .M2.Var / .M2.N
-                    .Dif.Var = v1 + v2
-                    ' Welch-Satterthwaite: var1 4, n1 5, var2 9, n2 10 give 2.89 / 0.25 = 11.56.
-                    .dfData = (v1 + v2) ^ 2 / (v1 * v1 / (.M1.N - 1) + v2 * v2 / (.M2.N - 1))
-                End If
-            ElseIf .M1.N >= 2 And .M2.N >= 2 Then
-                .Dif.Var = ((.M1.N - 1) * .M1.Var + (.M2.N - 1) * .M2.Var) / (.M1.N + .M2.N - 2) * (1 / .M1.N + 1 / .M2.N)
-                .dfData = .M1.N + .M2.N - 2
-            End If
-            .Dif.StdDev = Math.Sqrt(.Dif.Var)
-            .SDdiff = .Dif.StdDev
-            If .SDdiff > 0 And .Diff <> -1.7E+308 Then
-                .Z = .Diff / .SDdiff
-            Else
-                .Z = -1.7E+308
-            End If
         End With
     End Sub
 
-    ''' <summary>Adds one value of the given stage to a group: the count, the running sum in Mean, the value and its stage.</summary>
-    Private Sub AddStageValue(ByRef m As MeanType, ByVal values() As Double, ByVal stages() As Integer, ByVal value As Double, ByVal stage As Integer)
+    ''' <summary>
+    ''' Adds one value of the given stage to a group: the count, the running sum in Mean, the value
+    ''' and its stage; the value arrays grow when row frequencies pass their size.
+    ''' </summary>
+    Private Sub AddStageValue(ByRef m As MeanType, ByRef values() As Double, ByRef stages() As Integer, ByVal value As Double, ByVal stage As Integer)
+        If m.N + 1 > UBound(values) Then
+            ReDim Preserve values(2 * UBound(values) + 1)
+            ReDim Preserve stages(UBound(values))
+        End If
         m.N += 1
         values(CInt(m.N)) = value
         stages(CInt(m.N)) = stage

@@ -511,7 +511,7 @@ Partial Public NotInheritable Class GSTwoPoissons
             For Epoch = 1 To Cycles
                 For ColumnCount = 1 To _breakParms.NumBreaks
                     For PageIndex = ColumnCount + 1 To _breakParms.NumBreaks
-                        ComputeBreakPair()
+                        CollectTwoPoissonsStage(_looks, Min, Segments, Categories(1).Var.VarNo, Levels(Epoch).Var.VarNo, ColumnCount, PageIndex, _breakParms, Factors, ResultGrid, If(LineCount = 1, ControlFactors(1).Var.VarNo, 0))
                     Next
                 Next
             Next

@@ -546,7 +546,7 @@ Namespace ZENDEZO
                 For TrialCount = 1 To Flags
                     For ColumnCount = 1 To BreakParms.NumBreaks
                         For PageCount = ColumnCount + 1 To BreakParms.NumBreaks
-                            ProcessBreakPair()
+                            CollectTwoPoissonsStage(_looks, ChartWidth, Retries, CovariateFactors(1).Var.VarNo, InteractionFactors(TrialCount).Var.VarNo, ColumnCount, PageCount, BreakParms, Factors, CellGrid, If(TypeCode = 1, SecondaryFactors(1).Var.VarNo, 0))
                         Next
                     Next
                 Next

@@ -521,7 +521,7 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
             For _hiddenCount = 1 To _endIndex
                 For _columnCount = 1 To _breakParms.NumBreaks
                     For _selectedIndex = _columnCount + 1 To _breakParms.NumBreaks
-                        DataSetupGraphs()
+                        CollectTwoPoissonsStage(_looks, _sectionCount, _stepCount, _interactionFactors(1).Var.VarNo, _resultFactors(_hiddenCount).Var.VarNo, _columnCount, _selectedIndex, _breakParms, _factorList, _resultGrid, If(_statusCode = 1, _groupFactors(1).Var.VarNo, 0))
                     Next
                 Next
             Next
