@@ -263,22 +263,33 @@ Partial Module GroupSequentialModule
     End Function
 
     ''' <summary>
-    ''' The row pass of the one-sample readers. A row counts for look stage when its stage value
-    ''' (column stageVarNo) lies between 1 and stage, so the looks are cumulative, and only while
-    ''' stage does not pass the largest stage among the rows that count; rowValue gives the row's
-    ''' value, or Nothing when the row does not count, rowWeight (when given) how many times it
-    ''' counts. The values go to looks(stage).X1 with their stages in Look1, their count and sum to
-    ''' M1, the count to looks(0).N1In(stage).
+    ''' The row pass of the one-sample readers (see ReadStageRows): every row whose rowValue is not
+    ''' Nothing counts, its value going to looks(stage).X1 and M1.
     ''' </summary>
     Private Sub ReadOneSampleStage(ByVal looks() As LookType, ByVal stage As Integer, ByVal rowCount As Integer,
                                    ByVal stageVarNo As Integer, ByVal rowValue As Func(Of Integer, Double?),
                                    Optional ByVal rowWeight As Func(Of Integer, Integer) = Nothing)
+        ReadStageRows(looks, stage, rowCount, stageVarNo, Function(row As Integer) If(rowValue(row).HasValue, 1, 0), rowValue, rowWeight)
+    End Sub
+
+    ''' <summary>
+    ''' The row pass of all the look readers. rowGroup gives a row's group (1 for M1, 2 for M2, 0
+    ''' when the row does not count), rowValue its value, rowWeight (when given) how many times it
+    ''' counts. A row counts for look stage when its stage value (column stageVarNo) lies between
+    ''' 1 and stage, so the looks are cumulative, and only while stage does not pass the largest
+    ''' stage among the rows of the groups. The values go to X1/X2 with their stages in
+    ''' Look1/Look2, their counts and sums to M1/M2, the counts to looks(0).N1In and N2In.
+    ''' </summary>
+    Private Sub ReadStageRows(ByVal looks() As LookType, ByVal stage As Integer, ByVal rowCount As Integer,
+                              ByVal stageVarNo As Integer, ByVal rowGroup As Func(Of Integer, Integer),
+                              ByVal rowValue As Func(Of Integer, Double?), ByVal rowWeight As Func(Of Integer, Integer))
         Dim stageValue As Values.ValueType
         Dim maxStage As Double = 0
         stageValue.VarNo = stageVarNo
         stageValue.InternalType = ZENDEZO.Enums._InternalType.Numeric
+        ' The stage of a row that the filter shows and whose group counts, else 0.
         Dim rowStage = Function(row As Integer) As Double
-                           If Not FilterEvaluator.CanShowRow(row, True) Then Return 0
+                           If Not FilterEvaluator.CanShowRow(row, True) OrElse rowGroup(row) = 0 Then Return 0
                            stageValue.Row = row
                            Dim s As Object = ProcDataHelpers.GetSheetValue(stageValue)
                            If stageValue.IsMissing OrElse Not IsNumeric(s) Then Return 0
@@ -287,14 +298,13 @@ Partial Module GroupSequentialModule
 
         For row As Integer = 1 To rowCount
             If row Mod 1000 = 1 Then ChartHelpers.PollForCancel()
-            Dim s As Double = rowStage(row)
-            If s > maxStage AndAlso rowValue(row).HasValue Then maxStage = s
+            maxStage = Math.Max(maxStage, rowStage(row))
         Next row
 
         With looks(stage)
-            ReDim .X1(rowCount)
-            ReDim .Look1(rowCount)
+            ReDim .X1(rowCount), .X2(rowCount), .Look1(rowCount), .Look2(rowCount)
             MultiGroupAnalysis.ResetMean(.M1)
+            MultiGroupAnalysis.ResetMean(.M2)
             If stage <= maxStage Then
                 For row As Integer = 1 To rowCount
                     If row Mod 1000 = 1 Then ChartHelpers.PollForCancel()
@@ -304,14 +314,19 @@ Partial Module GroupSequentialModule
                         If v.HasValue Then
                             Dim copies As Integer = If(rowWeight Is Nothing, 1, rowWeight(row))
                             For c As Integer = 1 To copies
-                                AddStageValue(.M1, .X1, .Look1, v.Value, CInt(s))
+                                If rowGroup(row) = 1 Then
+                                    AddStageValue(.M1, .X1, .Look1, v.Value, CInt(s))
+                                Else
+                                    AddStageValue(.M2, .X2, .Look2, v.Value, CInt(s))
+                                End If
                             Next c
                         End If
                     End If
                 Next row
             End If
+            looks(0).N1In(stage) = .M1.N
+            If looks(0).N2In IsNot Nothing AndAlso stage <= UBound(looks(0).N2In) Then looks(0).N2In(stage) = .M2.N
         End With
-        looks(0).N1In(stage) = looks(stage).M1.N
     End Sub
 
     ''' <summary>
@@ -407,71 +422,32 @@ Partial Module GroupSequentialModule
     End Sub
 
     ''' <summary>
-    ''' The row pass of the two-group readers. A row of break group groupOne or groupTwo counts for
-    ''' look stage when its stage value (column stageVarNo) lies between 1 and stage and stage does
-    ''' not pass the largest stage of the two groups; its value (column dataVarNo), repeated by the
-    ''' row frequency (RowFrequency), goes to M1, X1 and Look1 or M2, X2 and Look2. The counts go to
-    ''' looks(0).N1In and N2In; the means, variances and SDs are finished (FinishStageMean) and Diff
-    ''' is mean 1 less mean 2 (-1.7E+308 when a group is empty).
+    ''' The row pass of the two-group readers (see ReadStageRows): rows of break group groupOne go
+    ''' to M1, rows of groupTwo to M2, with the value of column dataVarNo repeated by the row
+    ''' frequency (RowFrequency). Diff is mean 1 less mean 2 (-1.7E+308 when a group is empty).
     ''' </summary>
     Private Sub ReadTwoGroupStage(ByVal looks() As LookType, ByVal stage As Integer, ByVal rowCount As Integer,
                                   ByVal stageVarNo As Integer, ByVal dataVarNo As Integer,
                                   ByVal groupOne As Integer, ByVal groupTwo As Integer,
                                   ByVal breakParms As Reporting2.BreakParmType, ByVal factors() As Factors.FactorType,
                                   ByVal breakTable(,) As Object, ByVal freqVarNo As Integer)
-        Dim stageValue As Values.ValueType
         Dim dataValue As Values.ValueType
-        Dim maxStage As Double = 0
-        Dim weight As Func(Of Integer, Integer) = RowFrequency(freqVarNo)
-        stageValue.VarNo = stageVarNo
-        stageValue.InternalType = ZENDEZO.Enums._InternalType.Numeric
         dataValue.VarNo = dataVarNo
         dataValue.InternalType = ZENDEZO.Enums._InternalType.Numeric
-
-        ' The first pass finds the largest stage of the two groups.
-        For row As Integer = 1 To rowCount
-            If row Mod 1000 = 1 Then ChartHelpers.PollForCancel()
-            If FilterEvaluator.CanShowRow(row, True) Then
-                Dim code As Integer = CellClassifier.ClassifyRowGroup(row, breakParms, factors, breakTable)
-                If code = groupOne Or code = groupTwo Then
-                    stageValue.Row = row
-                    Dim s As Object = ProcDataHelpers.GetSheetValue(stageValue)
-                    If Not stageValue.IsMissing AndAlso IsNumeric(s) AndAlso CDbl(s) > maxStage Then maxStage = CDbl(s)
-                End If
-            End If
-        Next row
-
+        ReadStageRows(looks, stage, rowCount, stageVarNo,
+                      Function(row As Integer)
+                          Dim code As Integer = CellClassifier.ClassifyRowGroup(row, breakParms, factors, breakTable)
+                          If code = groupOne Then Return 1
+                          If code = groupTwo Then Return 2
+                          Return 0
+                      End Function,
+                      Function(row As Integer)
+                          dataValue.Row = row
+                          Dim v As Object = ProcDataHelpers.GetSheetValue(dataValue)
+                          If dataValue.IsMissing OrElse Not IsNumeric(v) Then Return Nothing
+                          Return CDbl(v)
+                      End Function, RowFrequency(freqVarNo))
         With looks(stage)
-            ReDim .X1(rowCount), .X2(rowCount), .Look1(rowCount), .Look2(rowCount)
-            MultiGroupAnalysis.ResetMean(.M1)
-            MultiGroupAnalysis.ResetMean(.M2)
-            If stage <= maxStage Then
-                For row As Integer = 1 To rowCount
-                    If row Mod 1000 = 1 Then ChartHelpers.PollForCancel()
-                    If FilterEvaluator.CanShowRow(row, True) Then
-                        Dim code As Integer = CellClassifier.ClassifyRowGroup(row, breakParms, factors, breakTable)
-                        If code = groupOne Or code = groupTwo Then
-                            stageValue.Row = row
-                            dataValue.Row = row
-                            Dim s As Object = ProcDataHelpers.GetSheetValue(stageValue)
-                            Dim v As Object = ProcDataHelpers.GetSheetValue(dataValue)
-                            If Not stageValue.IsMissing AndAlso Not dataValue.IsMissing AndAlso IsNumeric(s) AndAlso IsNumeric(v) _
-                               AndAlso 1 <= CDbl(s) AndAlso CDbl(s) <= stage Then
-                                Dim copies As Integer = If(weight Is Nothing, 1, weight(row))
-                                For c As Integer = 1 To copies
-                                    If code = groupOne Then
-                                        AddStageValue(.M1, .X1, .Look1, CDbl(v), CInt(s))
-                                    Else
-                                        AddStageValue(.M2, .X2, .Look2, CDbl(v), CInt(s))
-                                    End If
-                                Next c
-                            End If
-                        End If
-                    End If
-                Next row
-            End If
-            looks(0).N1In(stage) = .M1.N
-            looks(0).N2In(stage) = .M2.N
             FinishStageMean(.M1, .X1)
             FinishStageMean(.M2, .X2)
             If .M1.N >= 1 And .M2.N >= 1 Then
