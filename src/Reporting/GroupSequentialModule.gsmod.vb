@@ -174,10 +174,13 @@ Partial Module GroupSequentialModule
 
     ''' <summary>
     ''' Reads one look of a one-sample mean design from the sheet: the values of column dataVarNo,
-    ''' each repeated by its frequency when freqVarNo is given (see ReadOneSampleStage, RowFrequency). Diff is the mean less the mean under H0 (looks(0).Mean2Design),
+    ''' each repeated by its frequency when freqVarNo is given (see ReadOneSampleStage and
+    ''' RowFrequency). Diff is the mean less the mean under H0 (looks(0).Mean2Design), and
     ''' Dif.StdDev its standard error: knownSigma / sqrt(n) when a known sigma is given (z test),
     ''' else SD / sqrt(n) with dfData = n - 1 (t test); Z is Diff over that error, -1.7E+308 when it
     ''' cannot be computed. Example: n 16, mean 5.5, H0 5, SD 2 give an error of 0.5 and Z = 1.
+    ''' Poisson counts pass the square root of the H0 rate as the known sigma, so that the error is
+    ''' sqrt(rate0 / n), as the Poisson procedures' simulations compute it.
     ''' </summary>
     Friend Sub CollectOneMeanStage(ByVal looks() As LookType, ByVal stage As Integer, ByVal rowCount As Integer,
                                    ByVal stageVarNo As Integer, ByVal dataVarNo As Integer, ByVal knownSigma As Double,
