@@ -631,7 +631,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
                     For _lookIndex = _columnCount + 1 To _breakParms.NumBreaks
                         _maxIterations = 1
                         _randomSeed = 2
-                        ComputeStageSample()
+                        CollectTwoSurvivalStage(_looks, _significantDigits, _looksRemaining, _interactionFactors(1).Var.VarNo, _nuisanceFactors(1).Var.VarNo, _columnCount, _lookIndex, _breakParms, _factors, _gridValues, _altBreakParameters, _altFactors, _gridDisplay, _maxIterations, _randomSeed, _timePoints(_significantDigits), _lowerCurve(_significantDigits), _upperCurve(_significantDigits))
                         If _looks(_significantDigits).M1.N < 1 Then
                             _commentText = StringTable.ReadString(1138526) & _significantDigits.ToString()
                             GoTo L4

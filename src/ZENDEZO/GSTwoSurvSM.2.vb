@@ -719,7 +719,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
                For _tableRows = _columnCount + 1 To _breakParams.NumBreaks
                   _callMode = 1
                   _selectedRow = 2
-                  ComputeSampleSizes()
+                  CollectTwoSurvivalStage(_looks, _levelCount, _spacing, _factorsF(1).Var.VarNo, _factorsG(1).Var.VarNo, _columnCount, _tableRows, _breakParams, _factorsA, _gridCells, _breakParmAlt, _factorsB, _gridValues, _callMode, _selectedRow, _stageTimes(_levelCount), _survivalEstimates(_levelCount), _hazardEstimates(_levelCount))
                   If _looks(_levelCount).M1.N < 1 Then
                      _resultText = StringTable.ReadString(1138526) & _levelCount.ToString()
                      GoTo ExitWithErrorJ0
