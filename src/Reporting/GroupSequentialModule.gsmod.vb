@@ -425,16 +425,12 @@ Partial Module GroupSequentialModule
     End Sub
 
     ''' <summary>
-    ''' Reads one look of a two-group survival design at analysis time analysisTime. A row of break
-    ''' group groupOne (M1) or groupTwo (M2) counts when its event level (the event breaks) is
-    ''' levelZero (censored, 0) or levelOne (event, 1) and its entry time (column startVarNo) lies
-    ''' before analysisTime; X1/X2 get the indicators, X1Start/X2Start the entries and X1End/X2End
-    ''' the exits (column endVarNo). Each group's exposure runs from entry to the exit, or to the
-    ''' analysis time when the exit comes later or is missing, and only exits before the analysis time
-    ''' count as events (EventCount, and eventsOne/eventsTwo for the caller). The means are the event
-    ''' rates (events over exposure) with variance events / exposure^2; Z is the rate difference over
-    ''' sqrt(var1 + var2), -1.7E+308 when a group has no events. Example: 4 events over 200 and 2 over
-    ''' 200 give rates 0.02 and 0.01 and Z = 0.01 / sqrt(0.00015), about 0.82.
+    ''' Reads one look of a two-group survival design at analysis time analysisTime (see
+    ''' ReadSurvivalRows): break group groupOne goes to M1, groupTwo to M2, and eventsOne/eventsTwo
+    ''' get their events. The means are the event rates (events over exposure) with variance
+    ''' events / exposure^2; Z is the rate difference over sqrt(var1 + var2), -1.7E+308 when a group
+    ''' has no events. Example: 4 events over 200 and 2 over 200 give rates 0.02 and 0.01 and
+    ''' Z = 0.01 / sqrt(0.00015), about 0.82.
     ''' </summary>
     Friend Sub CollectTwoSurvivalStage(ByVal looks() As LookType, ByVal look As Integer, ByVal rowCount As Integer,
                                        ByVal startVarNo As Integer, ByVal endVarNo As Integer,
@@ -444,40 +440,14 @@ Partial Module GroupSequentialModule
                                        ByVal eventFactors() As Factors.FactorType, ByVal eventTable(,) As Object,
                                        ByVal levelZero As Integer, ByVal levelOne As Integer,
                                        ByVal analysisTime As Double, ByRef eventsOne As Double, ByRef eventsTwo As Double)
-        Dim startValue As Values.ValueType
-        Dim endValue As Values.ValueType
-        startValue.VarNo = startVarNo
-        startValue.InternalType = ZENDEZO.Enums._InternalType.Numeric
-        endValue.VarNo = endVarNo
-        endValue.InternalType = ZENDEZO.Enums._InternalType.Numeric
-
+        ReadSurvivalRows(looks(look), rowCount, startVarNo, endVarNo,
+                         Function(row As Integer)
+                             Dim code As Integer = CellClassifier.ClassifyRowGroup(row, breakParms, factors, breakTable)
+                             If code = groupOne Then Return 1
+                             If code = groupTwo Then Return 2
+                             Return 0
+                         End Function, eventParms, eventFactors, eventTable, levelZero, levelOne, analysisTime)
         With looks(look)
-            ReDim .X1(rowCount), .X2(rowCount), .X1Start(rowCount), .X2Start(rowCount), .X1End(rowCount), .X2End(rowCount)
-            MultiGroupAnalysis.ResetMean(.M1)
-            MultiGroupAnalysis.ResetMean(.M2)
-            MultiGroupAnalysis.ResetTwoMeansTTest(.TT)
-            For row As Integer = 1 To rowCount
-                If row Mod 1000 = 1 Then ChartHelpers.PollForCancel()
-                If Not FilterEvaluator.CanShowRow(row, True) Then Continue For
-                Dim code As Integer = CellClassifier.ClassifyRowGroup(row, breakParms, factors, breakTable)
-                Dim level As Integer = CellClassifier.ClassifyRowGroup(row, eventParms, eventFactors, eventTable)
-                If (code <> groupOne And code <> groupTwo) Or (level <> levelZero And level <> levelOne) Then Continue For
-                startValue.Row = row
-                endValue.Row = row
-                Dim entry As Object = ProcDataHelpers.GetSheetValue(startValue)
-                Dim leave As Object = ProcDataHelpers.GetSheetValue(endValue)
-                If startValue.IsMissing OrElse Not IsNumeric(entry) OrElse CDbl(entry) >= analysisTime Then Continue For
-                Dim exitTime As Double = If(endValue.IsMissing OrElse Not IsNumeric(leave), -1.7E+308, CDbl(leave))
-                Dim indicator As Double = If(level = levelOne, 1.0, 0.0)
-                If code = groupOne Then
-                    .M1.N += 1
-                    .X1(CInt(.M1.N)) = indicator : .X1Start(CInt(.M1.N)) = CDbl(entry) : .X1End(CInt(.M1.N)) = exitTime
-                Else
-                    .M2.N += 1
-                    .X2(CInt(.M2.N)) = indicator : .X2Start(CInt(.M2.N)) = CDbl(entry) : .X2End(CInt(.M2.N)) = exitTime
-                End If
-            Next row
-
             Dim var1 As Double = SurvivalRate(.M1, .X1, .X1Start, .X1End, analysisTime)
             Dim var2 As Double = SurvivalRate(.M2, .X2, .X2Start, .X2End, analysisTime)
             eventsOne = .M1.EventCount
@@ -489,11 +459,84 @@ Partial Module GroupSequentialModule
             End If
             .Dif.StdDev = If(var1 > 0 And var2 > 0, Math.Sqrt(var1 + var2), 0)
             SetLookZ(looks(look))
-            If .Dif.StdDev = 0 Then
-                .Dif.StdDev = -1.7E+308
-                .Dif.Var = -1.7E+308
-                .SDdiff = -1.7E+308
-            End If
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Reads one look of a one-sample survival design at analysis time analysisTime (see
+    ''' ReadSurvivalRows): every row goes to M1. M1.Mean is the event rate and Diff its distance
+    ''' from the null rate looks(0).Sig2K(0); observed gets the events and expected the events the
+    ''' null rate gives over the same exposure. Z is (rate - null rate - margin) over the Poisson
+    ''' error sqrt(events) / exposure, as the procedures' simulations form it (margin 0 for a plain
+    ''' test, the signed non-inferiority margin otherwise). Example: 12 events over 400 against a
+    ''' null rate of 0.02 give Z = 0.01 / 0.00866, about 1.15.
+    ''' </summary>
+    Friend Sub CollectOneSurvivalStage(ByVal looks() As LookType, ByVal look As Integer, ByVal rowCount As Integer,
+                                       ByVal startVarNo As Integer, ByVal endVarNo As Integer,
+                                       ByVal eventParms As Reporting2.BreakParmType,
+                                       ByVal eventFactors() As Factors.FactorType, ByVal eventTable(,) As Object,
+                                       ByVal levelZero As Integer, ByVal levelOne As Integer, ByVal analysisTime As Double,
+                                       ByRef observed As Double, ByRef expected As Double, ByVal margin As Double)
+        ReadSurvivalRows(looks(look), rowCount, startVarNo, endVarNo, Function(row As Integer) 1,
+                         eventParms, eventFactors, eventTable, levelZero, levelOne, analysisTime)
+        Dim nullRate As Double = looks(0).Sig2K(0)
+        With looks(look)
+            Dim exposure As Double
+            Dim variance As Double = SurvivalRate(.M1, .X1, .X1Start, .X1End, analysisTime, exposure)
+            observed = .M1.EventCount
+            expected = nullRate * exposure
+            .Diff = If(.M1.Mean <> -1.7E+308, .M1.Mean - nullRate, -1.7E+308)
+            .Dif.StdDev = If(variance > 0, Math.Sqrt(variance), 0)
+            SetLookZ(looks(look))
+            If .Z <> -1.7E+308 Then .Z = (.Diff - margin) / .Dif.StdDev
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' The row pass of the survival readers. A row counts when rowGroup gives it a group (1 for M1,
+    ''' 2 for M2), its event level (the event breaks) is levelZero (censored, 0) or levelOne (event,
+    ''' 1) and its entry time (column startVarNo) lies before analysisTime; X1/X2 get the
+    ''' indicators, X1Start/X2Start the entries and X1End/X2End the exits (column endVarNo,
+    ''' -1.7E+308 when missing: still followed).
+    ''' </summary>
+    Private Sub ReadSurvivalRows(ByRef look As LookType, ByVal rowCount As Integer, ByVal startVarNo As Integer,
+                                 ByVal endVarNo As Integer, ByVal rowGroup As Func(Of Integer, Integer),
+                                 ByVal eventParms As Reporting2.BreakParmType, ByVal eventFactors() As Factors.FactorType,
+                                 ByVal eventTable(,) As Object, ByVal levelZero As Integer, ByVal levelOne As Integer,
+                                 ByVal analysisTime As Double)
+        Dim startValue As Values.ValueType
+        Dim endValue As Values.ValueType
+        startValue.VarNo = startVarNo
+        startValue.InternalType = ZENDEZO.Enums._InternalType.Numeric
+        endValue.VarNo = endVarNo
+        endValue.InternalType = ZENDEZO.Enums._InternalType.Numeric
+
+        With look
+            ReDim .X1(rowCount), .X2(rowCount), .X1Start(rowCount), .X2Start(rowCount), .X1End(rowCount), .X2End(rowCount)
+            MultiGroupAnalysis.ResetMean(.M1)
+            MultiGroupAnalysis.ResetMean(.M2)
+            MultiGroupAnalysis.ResetTwoMeansTTest(.TT)
+            For row As Integer = 1 To rowCount
+                If row Mod 1000 = 1 Then ChartHelpers.PollForCancel()
+                If Not FilterEvaluator.CanShowRow(row, True) Then Continue For
+                Dim group As Integer = rowGroup(row)
+                Dim level As Integer = CellClassifier.ClassifyRowGroup(row, eventParms, eventFactors, eventTable)
+                If group = 0 Or (level <> levelZero And level <> levelOne) Then Continue For
+                startValue.Row = row
+                endValue.Row = row
+                Dim entry As Object = ProcDataHelpers.GetSheetValue(startValue)
+                Dim leave As Object = ProcDataHelpers.GetSheetValue(endValue)
+                If startValue.IsMissing OrElse Not IsNumeric(entry) OrElse CDbl(entry) >= analysisTime Then Continue For
+                Dim exitTime As Double = If(endValue.IsMissing OrElse Not IsNumeric(leave), -1.7E+308, CDbl(leave))
+                Dim indicator As Double = If(level = levelOne, 1.0, 0.0)
+                If group = 1 Then
+                    .M1.N += 1
+                    .X1(CInt(.M1.N)) = indicator : .X1Start(CInt(.M1.N)) = CDbl(entry) : .X1End(CInt(.M1.N)) = exitTime
+                Else
+                    .M2.N += 1
+                    .X2(CInt(.M2.N)) = indicator : .X2Start(CInt(.M2.N)) = CDbl(entry) : .X2End(CInt(.M2.N)) = exitTime
+                End If
+            Next row
         End With
     End Sub
 
@@ -501,11 +544,12 @@ Partial Module GroupSequentialModule
     ''' One group of a survival look at analysis time t: counts the subjects that entered before t
     ''' (N), their events before t (EventCount) and their exposure up to their exit or t, and sets
     ''' Mean to the event rate, StdDev to the rate and Var to events / exposure^2 (all -1.7E+308
-    ''' when there are no events). Returns that variance, 0 when there are no events.
+    ''' when there are no events). Returns that variance, 0 when there are no events, and the
+    ''' exposure through exposure.
     ''' </summary>
     Private Function SurvivalRate(ByRef m As MeanType, ByVal events() As Double, ByVal entries() As Double,
-                                  ByVal exits() As Double, ByVal t As Double) As Double
-        Dim exposure As Double = 0
+                                  ByVal exits() As Double, ByVal t As Double, Optional ByRef exposure As Double = 0) As Double
+        exposure = 0
         Dim count As Integer = 0
         Dim eventCount As Double = 0
         For i As Integer = 1 To CInt(m.N)

@@ -602,7 +602,7 @@ Partial Public NotInheritable Class GSOneSurv
             For _scatterLimit = 1 To _marginLeft
                 _currentGroup = 1
                 _dropoutCount = 2
-                ComputeGroupStatistics()
+                CollectOneSurvivalStage(Looks, _maxIterations, _columnWidth, _factorArrayTwo(1).Var.VarNo, _factorArrayThree(1).Var.VarNo, _secondBreakParameter, _secondFactorItems, _secondDataGrid, _currentGroup, _dropoutCount, _scatterX(_maxIterations), _lowerBounds(_maxIterations), _upperBounds(_maxIterations), 0)
                 If Looks(_maxIterations).M1.N < 1 Then
                     _watermarkText = StringTable.ReadString(1131348) & _maxIterations.ToString()
                     GoTo L4
