@@ -453,11 +453,11 @@ Partial Public NotInheritable Class GSOneMeanTNI
 				' RunStageIteration runs once for each column within each stage. Both loop
 				' counters are fields, not locals.
 				For _minSampleCount = 1 To _gridColumns
-					RunStageIteration()
+					CollectOneMeanStage(_looks, _stageCount, _lineWidth, _timeFactors(1).Var.VarNo, _interactionFactors(_minSampleCount).Var.VarNo, 0)
 				Next
 			Next
 			_lookCount = _looks(0).NumStages
-			CalcInfoValData()
+			ComputeCumulativeStages(_looks, _meanType)
 			' _roundingDigits holds the number of data stages here. It bounds every CurrentStage
 			' loop below, covering looks 0 to that count.
 			FinalGroup = _looks(0).NumStagesData

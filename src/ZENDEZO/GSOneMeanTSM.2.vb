@@ -484,7 +484,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 				ChartHelpers.PollForCancel()
 
 				For ProgressValue = 1 To GridStep
-					OptimalN()
+					CollectOneMeanStage(_looks, DecimalPlaces, ColumnIndex, InteractionFactors(1).Var.VarNo, ResponseFactors(ProgressValue).Var.VarNo, 0)
 				Next ProgressValue
 
 			Next DecimalPlaces
@@ -493,7 +493,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 			' it.
 			_lookCount = _looks(0).NumStages
 
-			InterimAnalysis()
+			ComputeCumulativeStages(_looks, _meanType)
 
 			' LeftMargin bounds every per-stage loop below, so only looks 0 to NumStagesData are
 			' filled.

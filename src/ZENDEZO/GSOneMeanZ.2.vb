@@ -473,15 +473,15 @@ Partial Public NotInheritable Class GSOneMeanZ
             GlobalSettings.CurrentSheetFormat.ExtraRows = 100
             ChartHelpers.PollForCancel()
             For ResultIndex = 1 To FontSize
-                ProcessResult()
+                CollectOneMeanStage(_looks, MaxRows, SeriesCount, CovariateFactors(1).Var.VarNo, DerivedFactors(ResultIndex).Var.VarNo, MeanType.Sigma1(0))
             Next
         Next
 
         _groupCount = _looks(0).NumStages
-        PrepareStages()
+        ComputeCumulativeStages(_looks, MeanType)
         _finalStep = _looks(0).NumStagesData
         StartColumn = _finalStep
-        ComputeStageTables()
+        ComputeLookInformation(_looks, _finalStep, MeanType.RemainLookProps, _looks(0).Sig1K, AddressOf RENLEVO.ComputeInformation)
 
         ' When data covers every stage, only the looks before the last are checked, because the
         ' last look may reach 1. For example, 4 stages with 4 data stages checks looks 1 to 3.

@@ -803,17 +803,17 @@ Partial Public NotInheritable Class GSOneMeanZNI
                 ' Lets a cancel request take effect before this stage's iterations.
                 ChartHelpers.PollForCancel()
                 For Sequence = 1 To Bottom
-                    ProcessIteration()
+                    CollectOneMeanStage(Looks, Rows, Top, Levels(1).Var.VarNo, Groups(Sequence).Var.VarNo, _meanType.Sigma1(0))
                 Next
             Next
 
             ' Seed is the number of stages with data. It bounds every per-stage loop below, so
             ' only looks 0 to Seed get boundaries and nominal levels.
             LookCount = Looks(0).NumStages
-            PrepareLooks()
+            ComputeCumulativeStages(Looks, _meanType)
             _completedStages = Looks(0).NumStagesData
             Seed = _completedStages
-            ComputeInformation()
+            ComputeLookInformation(Looks, Seed, _meanType.RemainLookProps, Looks(0).Sig1K, AddressOf RENLEVO.ComputeInformation)
 
             ' When every stage has data, the last look is left out because its fraction is
             ' expected to reach 1. Any earlier look at 1 or more is rejected. With 4 stages all

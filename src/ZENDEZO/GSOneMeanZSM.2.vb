@@ -486,7 +486,7 @@ Namespace ZENDEZO
                 ChartHelpers.PollForCancel()
 
                 For ScatterSlope = 1 To RulerCount
-                    ComputeStageSample()
+                    CollectOneMeanStage(Looks, FirstRowIndex, MaxIterations, FactorLevels(1).Var.VarNo, SecondaryLevels(ScatterSlope).Var.VarNo, _meanType.Sigma1(0))
                 Next
             Next
 
@@ -494,10 +494,10 @@ Namespace ZENDEZO
             ' number of stages with data, read after FillActualInformation has run, and
             ' SelectedRowIndex bounds the entries filled in the boundary loops.
             LastIndex = Looks(0).NumStages
-            FillActualInformation()
+            ComputeCumulativeStages(Looks, _meanType)
             FirstIndex = Looks(0).NumStagesData
             SelectedRowIndex = FirstIndex
-            ComputeStageInformation()
+            ComputeLookInformation(Looks, FirstIndex, _meanType.RemainLookProps, Looks(0).Sig1K, AddressOf RENLEVO.ComputeInformation)
 
             ' The final look may reach a fraction of 1, so it is left out of the check when the
             ' data already cover every stage. Any earlier look at 1 or above stops the run with a

@@ -492,19 +492,19 @@ Namespace ZENDEZO
                 GlobalSettings.CurrentSheetFormat.ExtraRows = 100
                 Call ChartHelpers.PollForCancel()
                 For Rank = 1 To PageCount
-                    Call ReportProgress()
+                    Call CollectOneMeanStage(Looks, ColumnIndex, StartColumn, InteractionFactors(1).Var.VarNo, AllFactors(Rank).Var.VarNo, Math.Sqrt(Looks(0).Sig2K(0)), If(DecimalPlaces = 1, ReferenceFactors(1).Var.VarNo, 0))
                 Next
             Next
 
             ' Limit sets the Pow arrays to the same 0 to Limit + 1 range as Looks.
             Limit = Looks(0).NumStages
-            Call PrepareStages()
+            Call ComputeCumulativeStages(Looks, MeanType)
 
             ' TopMargin is taken after PrepareStages and bounds every per-look loop below, from
             ' look 0 to TopMargin.
             Anchor = Looks(0).NumStagesData
             TopMargin = Anchor
-            Call ComputeStageValues()
+            Call ComputeLookInformation(Looks, Anchor, MeanType.RemainLookProps, Looks(0).Sig2K, AddressOf PoissonInformation)
             ' When data exist for every stage, the last stage is left out of the check, since its
             ' proportion is expected to reach 1. Otherwise every data stage is checked. Any
             ' checked proportion of 1 or more stops the run. For example, with 3 stages, the

@@ -556,14 +556,14 @@ Partial Public NotInheritable Class GSOnePoissonSM
                 ChartHelpers.PollForCancel()
 
                 For _weightIndex = 1 To _pageHeight
-                    ComputeStageProbabilities()
+                    CollectOneMeanStage(_lookTypes, _sampleSize, _batchSize, _interactionFactors(1).Var.VarNo, _randomFactors(_weightIndex).Var.VarNo, Math.Sqrt(_lookTypes(0).Sig2K(0)), If(_groupCount = 1, _factorList(1).Var.VarNo, 0))
                 Next
 
             Next
 
             ' LookCount sizes all the work arrays below.
             LookCount = _lookTypes(0).NumStages
-            ComputeSummary()
+            ComputeCumulativeStages(_lookTypes, _meanType)
 
             ' _minEnrollment, copied from NumStagesData, is the last look row filled in every
             ' per-look loop below.

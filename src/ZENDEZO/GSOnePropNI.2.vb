@@ -578,12 +578,12 @@ Namespace ZENDEZO
 				For Iteration = 1 To Total
 					DecimalPlaces = 1
 					Precision = 2
-					ProcessFactorLevel()
+					CollectOnePropStage(_looks, MinValue, SortOrder, ResponseFactors(1).Var.VarNo, SecondBreakParameters, SecondFactors, SecondGridData, DecimalPlaces, Precision, If(ColumnIndex = 1, TreatmentFactors(1).Var.VarNo, 0), _meanType)
 				Next
 			Next
 
 			_stageCount = _looks(0).NumStages
-			ComputeStageStatistics()
+			ComputeCumulativeStages(_looks, _meanType)
 			SectionCount = _looks(0).NumStagesData
 			Height = SectionCount
 			ComputeInformation()

@@ -491,12 +491,12 @@ Partial Public NotInheritable Class GSOnePropSM
             For Priority = 1 To EndIndex
                 LineCount = 1
                 PrintWidth = 2
-                ProcessFactorLevel()
+                CollectOnePropStage(_looks, ColumnWidth, MaxItems, OutcomeFactors(1).Var.VarNo, BreakParameterList, FactorList, OutputGrid, LineCount, PrintWidth, If(SymbolCount = 1, TreatmentFactors(1).Var.VarNo, 0), MeanSpec)
             Next
         Next
 
         _lookCount = _looks(0).NumStages
-        ComputeStageInformation()
+        ComputeCumulativeStages(_looks, MeanSpec)
         InterimLook = _looks(0).NumStagesData
         _lastLook = InterimLook
         ComputeInformationLevels()

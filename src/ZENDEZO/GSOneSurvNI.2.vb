@@ -355,7 +355,7 @@ Partial Public NotInheritable Class GSOneSurvNI
             _secondGridCells(1, 1) = _marginText : _secondGridCells(1, 2) = _pageTitle
             GlobalSettings.CurrentSheetFormat.ExtraRows = 100 : Call ChartHelpers.PollForCancel()
             For _iterationLimit = 1 To _repeatCount
-                _maxColumns = 1 : _rowOffset = 2 : Call MatDimStart()
+                _maxColumns = 1 : _rowOffset = 2 : Call CollectOneSurvivalStage(Looks, _columnIndex, _visibleRows, _columnFactors(1).Var.VarNo, _summaryFactors(1).Var.VarNo, _secondBreakParameter, _secondFactors, _secondGridCells, _maxColumns, _rowOffset, StageTimes(_columnIndex), _primaryValues(_columnIndex), _secondaryValues(_columnIndex), If(Looks(0).AlternativeHypo = 1, Looks(0).NIM, -Looks(0).NIM))
                 ' The message ends with the number of the failing look.
                 If Looks(_columnIndex).M1.N < 1.0# Then _fontFamily = StringTable.ReadString(1131348) & _columnIndex.ToString : GoTo ErrorHandler
             Next
@@ -365,7 +365,7 @@ Partial Public NotInheritable Class GSOneSurvNI
             If Looks(i).Z = -1.7E+308 Then _fontFamily = StringTable.ReadString(1131403) : GoTo ErrorHandler
         Next
         ' MaxStage sets the top index, MaxStage + 1, of every boundary work array below.
-        MaxStage = Looks(0).NumStages : Call ComputeStageTotals()
+        MaxStage = Looks(0).NumStages : Call ComputeCumulativeStages(Looks, MeanType)
 
         ' _tickCount limits which looks receive boundary values later: 0 through NumStagesData.
         FinalStageNumber = Looks(0).NumStagesData : _tickCount = FinalStageNumber : Call ComputeInformationValues()

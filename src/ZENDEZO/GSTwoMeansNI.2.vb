@@ -672,7 +672,7 @@ Namespace ZENDEZO
                     ' Loop through the Breaks
                     For _columnCount = 1 To _breakParams.NumBreaks
                         For _iterationCount = _columnCount + 1 To _breakParams.NumBreaks
-                            Call MainCreateForm()
+                            Call CollectTwoMeansStage(_looks, _widthValue, _sortOrder, _tertiaryFactors(1).Var.VarNo, _allFactors(_majorVersion).Var.VarNo, _columnCount, _iterationCount, _breakParams, _factorsList, _gridValues, _meanSettings.Sigma1(0), _meanSettings.Sigma2(0), _meanSettings.tType)
                         Next
                     Next
                 Next
@@ -681,7 +681,7 @@ Namespace ZENDEZO
             ' _groupCount stays equal to NumStages. NumStagesData is read only after
             ' ComputeStageSigmas, and _marginTop bounds every per-look loop that follows.
             _groupCount = _looks(0).NumStages
-            Call ComputePercentInfo()
+            Call ComputeCumulativeStages(_looks, _meanSettings)
             _referenceGroup = _looks(0).NumStagesData
             _marginTop = _referenceGroup
             Call ComputeInformation()

@@ -531,7 +531,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
                 ' breaks give the pairs (1,2), (1,3) and (2,3).
                 For _columnCount = 1 To _breakParms.NumBreaks
                     For _decimalPlaces = _columnCount + 1 To _breakParms.NumBreaks
-                        ProcessBreakPair()
+                        CollectTwoMeansStage(_looks, _seedValue, _repeatIndex, _factorsTertiary(1).Var.VarNo, _factorsQuaternary(_countA).Var.VarNo, _columnCount, _decimalPlaces, _breakParms, _factorsPrimary, _resultGrid, _meanParams.Sigma1(0), _meanParams.Sigma2(0), _meanParams.tType)
                     Next
                 Next
             Next
@@ -540,7 +540,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
         ' GroupCount + 1 is the upper bound used for every working look array below, matching
         ' _looks.
         GroupCount = _looks(0).NumStages
-        ComputeStageStatistics()
+        ComputeCumulativeStages(_looks, _meanParams)
         CurrentIndex = _looks(0).NumStagesData
         ' _firstStage bounds every loop over looks below, so only looks 0.._firstStage get
         ' boundaries filled in.

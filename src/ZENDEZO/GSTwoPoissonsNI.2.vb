@@ -546,14 +546,14 @@ Namespace ZENDEZO
                 For TrialCount = 1 To Flags
                     For ColumnCount = 1 To BreakParms.NumBreaks
                         For PageCount = ColumnCount + 1 To BreakParms.NumBreaks
-                            ProcessBreakPair()
+                            CollectTwoPoissonsStage(_looks, ChartWidth, Retries, CovariateFactors(1).Var.VarNo, InteractionFactors(TrialCount).Var.VarNo, ColumnCount, PageCount, BreakParms, Factors, CellGrid, If(TypeCode = 1, SecondaryFactors(1).Var.VarNo, 0))
                         Next
                     Next
                 Next
             Next
 
             MaxStage = _looks(0).NumStages
-            ComputeStageStatistics()
+            ComputeCumulativeStages(_looks, _meanType)
             MaxIterations = _looks(0).NumStagesData
             MarginTop = MaxIterations
             ComputeInformation()
