@@ -245,7 +245,7 @@ Partial Friend NotInheritable Class BlandAltmanReport
                 FillReportSections()
             Case 3
                 ComputeAgreement()
-                WriteReport2()
+                FillReportSections()
         End Select
         AutoReportModule.ReadSectionList(0, _rulerCount, _sectionLists, _sectionNotes)
 

@@ -16,18 +16,18 @@ Partial Public NotInheritable Class Props2corr2014
         _detailItem.Cell22 = _options.Inputs.P22
         ' The checks below test this Coefficients copy. The top-level cells hold the same four
         ' values.
-        _detailItem.Coefficients.Cell11 = _options.Inputs.P11
-        _detailItem.Coefficients.Cell12 = _options.Inputs.P12
-        _detailItem.Coefficients.Cell21 = _options.Inputs.P21
-        _detailItem.Coefficients.Cell22 = _options.Inputs.P22
-        If _detailItem.Coefficients.Cell11 < 0 Or _detailItem.Coefficients.Cell12 < 0 Or _detailItem.Coefficients.Cell21 < 0 Or _detailItem.Coefficients.Cell22 < 0 Then
+        _detailItem.Cell11 = _options.Inputs.P11
+        _detailItem.Cell12 = _options.Inputs.P12
+        _detailItem.Cell21 = _options.Inputs.P21
+        _detailItem.Cell22 = _options.Inputs.P22
+        If _detailItem.Cell11 < 0 Or _detailItem.Cell12 < 0 Or _detailItem.Cell21 < 0 Or _detailItem.Cell22 < 0 Then
             _crossTab.FormError = StringTable.ReadString(1036429)
             _crossTab.ErrorFlag = 1
             Exit Sub
         End If
         ' The four cells must total at least 1. For example, 0.3 + 0.2 + 0.1 + 0.39 = 0.99 is
         ' rejected.
-        If _detailItem.Coefficients.Cell11 + _detailItem.Coefficients.Cell21 + _detailItem.Coefficients.Cell12 + _detailItem.Coefficients.Cell22 < 1 Then
+        If _detailItem.Cell11 + _detailItem.Cell21 + _detailItem.Cell12 + _detailItem.Cell22 < 1 Then
             _crossTab.FormError = StringTable.ReadString(1036482)
             _crossTab.ErrorFlag = 1
             Exit Sub

@@ -13,7 +13,7 @@ Partial Public NotInheritable Class Props2corr2014
     Private Sub CalculateResults()
         ' There is no check on the mode value itself, so an unexpected ReportMode falls through to
         ' the H/I branch rather than producing an empty section.
-        Select Case _detailItem.ReportMode
+        Select Case _detailItem.SolveFor
             Case 0
                 ' The flags are combined with Or and compared with zero. The header is written
                 ' only when at least one test in this mode is shown, so a section with no rows
