@@ -18,7 +18,7 @@ Partial Public NotInheritable Class Props2corr2014
                 ' The flags are combined with Or and compared with zero. The header is written
                 ' only when at least one test in this mode is shown, so a section with no rows
                 ' gets no title or column headings either.
-                If (_detailItem.ShowTestD Or _detailItem.ShowTestA Or _detailItem.ShowTestB Or _detailItem.ShowTestC Or _detailItem.ShowTestE) <> 0 Then
+                If (_detailItem.Flag0D Or _detailItem.Flag0A Or _detailItem.Flag0B Or _detailItem.Flag0C Or _detailItem.Flag0E) <> 0 Then
                     ' These stops are identical in all three modes. Ten entries lay out the seven
                     ' report columns, and they must stay in step with the seven values each row
                     ' passes to AppendValues.
@@ -36,7 +36,7 @@ Partial Public NotInheritable Class Props2corr2014
                     AutoReportModule.Invoke(StringTable.ReadString(1302414), 0, StringTable.ReadString(1302433), 0, StringTable.ReadString(1302438), 0, StringTable.ReadString(1302443), 0, StringTable.ReadString(1140076), 0, StringTable.ReadString(825938), 0, _detailItem.RunLabel & StringTable.ReadString(244240), 0, _header)
                 End If
 
-                If _detailItem.ShowTestA <> 0 Then
+                If _detailItem.Flag0A <> 0 Then
                     ' New Object(7) creates slots 0 to 7. Slot 0 is never used, and slots 1 to 7
                     ' are the seven columns.
                     _rowValues = New Object(7) {}
@@ -64,7 +64,7 @@ Partial Public NotInheritable Class Props2corr2014
                     AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _header, "", 0)
                 End If
 
-                If _detailItem.ShowTestB <> 0 Then
+                If _detailItem.Flag0B <> 0 Then
                     _rowValues = New Object(7) {}
                     _rowValues(1) = StringTable.ReadString(1302473) & If(_detailItem.ResultE.Parameter <> 0, StringTable.ReadString(911208), "")
                     _rowValues(2) = ListSamples.FormatNumberValue(_detailItem.ReinforcementRatio.Value, _detailItem.NumberFormat2)
@@ -82,7 +82,7 @@ Partial Public NotInheritable Class Props2corr2014
                     AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _header, "", 0)
                 End If
 
-                If _detailItem.ShowTestC <> 0 Then
+                If _detailItem.Flag0C <> 0 Then
                     _rowValues = New Object(7) {}
                     _rowValues(1) = StringTable.ReadString(1302508) & If(_detailItem.ResultE.Parameter <> 0, StringTable.ReadString(911208), "")
                     _rowValues(2) = ListSamples.FormatNumberValue(_detailItem.ReinforcementRatio.Value, _detailItem.NumberFormat2)
@@ -102,7 +102,7 @@ Partial Public NotInheritable Class Props2corr2014
                     AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _header, "", 0)
                 End If
 
-                If _detailItem.ShowTestD <> 0 Then
+                If _detailItem.Flag0D <> 0 Then
                     _rowValues = New Object(7) {}
                     _rowValues(1) = StringTable.ReadString(1302557)
                     _rowValues(2) = ListSamples.FormatNumberValue(_detailItem.ReinforcementRatio.Value, _detailItem.NumberFormat2)
@@ -117,7 +117,7 @@ Partial Public NotInheritable Class Props2corr2014
                     AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _header, "", 0)
                 End If
 
-                If _detailItem.ShowTestE <> 0 Then
+                If _detailItem.Flag0E <> 0 Then
                     _rowValues = New Object(7) {}
                     _rowValues(1) = StringTable.ReadString(733164)
                     _rowValues(2) = ListSamples.FormatNumberValue(_detailItem.ReinforcementRatio.Value, _detailItem.NumberFormat2)
@@ -137,23 +137,23 @@ Partial Public NotInheritable Class Props2corr2014
 
                 ' This footnote goes with the suffix added to the labels of rows A, B and C, so it
                 ' is written only under the same ResultE.Parameter condition.
-                If (_detailItem.ResultE.Parameter <> 0) And (_detailItem.ShowTestA Or _detailItem.ShowTestB Or _detailItem.ShowTestC) Then
+                If (_detailItem.ResultE.Parameter <> 0) And (_detailItem.Flag0A Or _detailItem.Flag0B Or _detailItem.Flag0C) Then
                     AutoReportModule.AddFooterText(StringTable.ReadString(1302578), 0, _header, 0)
                 End If
                 ' Rows D, F and H share the label 1302557, and each of them is followed by
                 ' footnote 1302708.
-                If _detailItem.ShowTestD <> 0 Then
+                If _detailItem.Flag0D <> 0 Then
                     AutoReportModule.AddFooterText(StringTable.ReadString(1302708), 0, _header, 0)
                 End If
                 ' The layout is applied once, after all rows and footnotes have been appended, so
                 ' the block that is kept together covers the header, the rows and the footers. Any
                 ' new row or footnote must be added before this call.
-                If (_detailItem.ShowTestD Or _detailItem.ShowTestA Or _detailItem.ShowTestB Or _detailItem.ShowTestC Or _detailItem.ShowTestE) <> 0 Then
+                If (_detailItem.Flag0D Or _detailItem.Flag0A Or _detailItem.Flag0B Or _detailItem.Flag0C Or _detailItem.Flag0E) <> 0 Then
                     AutoReportModule.ApplyKeepTogetherLayout(_header, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
                 End If
 
             Case 1
-                If (_detailItem.ShowTestF Or _detailItem.ShowTestG) <> 0 Then
+                If (_detailItem.Flag1A Or _detailItem.Flag1B) <> 0 Then
                     ' Mode 1 repeats the mode 0 header setup with its own title and parameter
                     ' line.
                     Dim tabStops As Double() = {0, 0.5, 2.4, 1, 1, 0.9, 0.9, 0.3, 0.7, 0.7}
@@ -180,7 +180,7 @@ Partial Public NotInheritable Class Props2corr2014
                     AutoReportModule.Invoke(StringTable.ReadString(1302414), 0, StringTable.ReadString(1302433), 0, StringTable.ReadString(1302438), 0, StringTable.ReadString(1302443), 0, StringTable.ReadString(1140076), 0, StringTable.ReadString(825938), 0, _detailItem.RunLabel & StringTable.ReadString(244240), 0, _header)
                 End If
 
-                If _detailItem.ShowTestF <> 0 Then
+                If _detailItem.Flag1A <> 0 Then
                     _rowValues = New Object(7) {}
                     _rowValues(1) = StringTable.ReadString(1302557)
                     _rowValues(2) = ListSamples.FormatNumberValue(_detailItem.ReinforcementRatio.Value, _detailItem.NumberFormat2)
@@ -194,7 +194,7 @@ Partial Public NotInheritable Class Props2corr2014
                     AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _header, "", 0)
                 End If
 
-                If _detailItem.ShowTestG <> 0 Then
+                If _detailItem.Flag1B <> 0 Then
                     _rowValues = New Object(7) {}
                     _rowValues(1) = StringTable.ReadString(733164)
                     _rowValues(2) = ListSamples.FormatNumberValue(_detailItem.ReinforcementRatio.Value, _detailItem.NumberFormat2)
@@ -206,15 +206,15 @@ Partial Public NotInheritable Class Props2corr2014
                     AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _header, "", 0)
                 End If
 
-                If _detailItem.ShowTestF <> 0 Then
+                If _detailItem.Flag1A <> 0 Then
                     AutoReportModule.AddFooterText(StringTable.ReadString(1302708), 0, _header, 0)
                 End If
-                If (_detailItem.ShowTestF Or _detailItem.ShowTestG) <> 0 Then
+                If (_detailItem.Flag1A Or _detailItem.Flag1B) <> 0 Then
                     AutoReportModule.ApplyKeepTogetherLayout(_header, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
                 End If
 
             Case Else
-                If (_detailItem.ShowTestH Or _detailItem.ShowTestI) <> 0 Then
+                If (_detailItem.Flag2A Or _detailItem.Flag2B) <> 0 Then
                     Dim tabStops As Double() = {0, 0.5, 2.4, 1, 1, 0.9, 0.9, 0.3, 0.7, 0.7}
                     AutoReportModule.ApplyTabPreset(3, tabStops, _rulers(6))
                     AutoReportModule.ApplyRulerJustifications(_rulers(6), _header)
@@ -240,7 +240,7 @@ Partial Public NotInheritable Class Props2corr2014
                 ' This mode reports 1 - ProbLevel rather than ProbLevel, and it decides
                 ' significance on that complement. For example, a ProbLevel of 0.97 is shown as
                 ' 0.03, and with Alpha 0.05 that gives 202321.
-                If _detailItem.ShowTestH <> 0 Then
+                If _detailItem.Flag2A <> 0 Then
                     ' The sentinel value is passed through without subtracting it from 1, so the
                     ' row shows the sentinel and an empty decision. Note that the decision here is
                     ' an empty string, not Nothing as in the other modes.
@@ -270,7 +270,7 @@ Partial Public NotInheritable Class Props2corr2014
                     AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _header, "", 0)
                 End If
 
-                If _detailItem.ShowTestI <> 0 Then
+                If _detailItem.Flag2B <> 0 Then
                     If _detailItem.ResultG.ProbLevel = -1.7E+308 Then
                         _scaleFactor = -1.7E+308
                         _titleText = ""
@@ -293,10 +293,10 @@ Partial Public NotInheritable Class Props2corr2014
                     AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _header, "", 0)
                 End If
 
-                If _detailItem.ShowTestH <> 0 Then
+                If _detailItem.Flag2A <> 0 Then
                     AutoReportModule.AddFooterText(StringTable.ReadString(1302708), 0, _header, 0)
                 End If
-                If (_detailItem.ShowTestH Or _detailItem.ShowTestI) <> 0 Then
+                If (_detailItem.Flag2A Or _detailItem.Flag2B) <> 0 Then
                     AutoReportModule.ApplyKeepTogetherLayout(_header, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
                 End If
         End Select
