@@ -11,7 +11,7 @@ Namespace Reporting
         ''' Adds the section for profile 0, 1 or 2 at most once per options instance. Any other
         ''' profile value writes nothing and leaves options unchanged.
         ''' </summary>
-        Public Sub ApplyProfile(profile As Integer, [variant] As Integer, ByRef options As AnalysisOptions, ByRef bootData As BootType, ByRef report As HeType)
+        Public Sub ApplyProfile(profile As Integer, [variant] As Integer, ByRef options As LogLinearModels.AnalysisOptions, ByRef bootData As BootType, ByRef report As HeType)
             Dim shown As Boolean = False
 
             Dim headingText As String = ""

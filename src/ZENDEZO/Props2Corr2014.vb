@@ -21,7 +21,7 @@ Partial Public NotInheritable Class Props2corr2014
     Private _panelObjects(0) As PanelObjType
     Private _rowValues(0) As Object
     Private _rowCount As Integer = 0
-    Private _options As AnalysisOptions
+    Private _options As LogLinearModels.AnalysisOptions
     Private _scaleFactor As Double
     Private _labelNames(0) As String
     Private _rulers(0) As RulerType
