@@ -121,7 +121,7 @@ Partial Friend NotInheritable Class ProfileCalculator
 
         AutoReportModule.ResetDocumentState(_heSection)
         PopulateRulers()
-        PrepareData()
+        PrepareReportTitles()
 
         ChartHelpers.PollForCancel()
 

@@ -127,7 +127,7 @@ Partial Friend NotInheritable Class ProfileCalculator
             Call ShowLoadError() : Exit Sub
         End If
 
-        UpdateEstimates()
+        StoreResultsToArray()
 
         _previousResidual = _convergedValue ' Set the LogLikelihood of the last iteration
         ReDim _priorVector(_matrixSize)
@@ -155,7 +155,7 @@ L9399:
                 Call ShowLoadError() : Exit Sub
             End If
 
-            UpdateEstimates()
+            StoreResultsToArray()
             If _previousResidual < _convergedValue Then
                 ' Multiplying by 10 grows the adjustment after a worse fit. The tiny addend lets
                 ' an adjustment of zero grow as well.
