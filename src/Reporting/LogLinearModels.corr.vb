@@ -354,7 +354,7 @@ Partial Module LogLinearModels
         Public Hyp As TslsDefinitions.P2ScoreType
         Public Hypo() As Double
         Public HypoCount As Integer
-        Public HypoTable As AnalysisModels.HypoType
+        Public HypoTable As AnalysisModels.HypoType()
         Public HypoTestTable() As AnalysisModels.HypoType
         Public ICalc As Double
         Public iDataSheet As Double
