@@ -1080,11 +1080,11 @@ LineDone:
         Call Evaluator.UpdateAggregateTotals(Dp.Scores)
         Dp.Scores.P1 = Dp.P1
         Dp.Scores.P2 = Dp.P2
-        Dp.Scores.Delta = Dp.Delta
+        Dp.Scores.ParamValue7 = Dp.Delta
         Dp.Scores.TestVar = Dp.TestVar
         Dp.Scores.CIVar = Dp.CIVar
-        Dp.Scores.Ratio = Dp.Ratio
-        Dp.Scores.OddsRatio = Dp.OddsRatio
+        Dp.Scores.ParamValue9 = Dp.Ratio
+        Dp.Scores.ParamValue8 = Dp.OddsRatio
         Dp.Scores.AddFib = Dp.AddFib
         Dp.Scores.AddFra = Dp.AddFra
         ' Rows are numbered from 1. Each starts at the missing code, so a test that is not run
@@ -1168,10 +1168,10 @@ LineDone:
                 ' AOCervSD blocks read Dp.Scores.
                 SaveP1 = Dp.Scores.P1
                 SaveP2 = Dp.Scores.P2
-                SaveDelta = Dp.Scores.Delta
+                SaveDelta = Dp.Scores.ParamValue7
                 Dp.Scores.P1 = Dp.ZP1
                 Dp.Scores.P2 = Dp.ZP2
-                Dp.Scores.Delta = Dp.ZDelta
+                Dp.Scores.ParamValue7 = Dp.ZDelta
                 If Dp.PointProbs <> 0 Then
                     Call ProbabilityBounds.FillHypothesisResults(37, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                     Call ProbabilityBounds.FillHypothesisResults(50, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
@@ -1222,7 +1222,7 @@ LineDone:
                 ' the Alt values of P1, P2 and Delta.
                 Dp.Scores.P1 = Dp.ZP1Alt
                 Dp.Scores.P2 = Dp.ZP2Alt
-                Dp.Scores.Delta = Dp.ZDeltaAlt
+                Dp.Scores.ParamValue7 = Dp.ZDeltaAlt
                 If Dp.PointProbs <> 0 Then
                     Call ProbabilityBounds.FillHypothesisResults(137, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                     Call ProbabilityBounds.FillHypothesisResults(150, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
@@ -1273,17 +1273,17 @@ LineDone:
                 ' later restore the Z-score values.
                 Dp.Scores.P1 = SaveP1
                 Dp.Scores.P2 = SaveP2
-                Dp.Scores.Delta = SaveDelta
+                Dp.Scores.ParamValue7 = SaveDelta
             End If
             ' This block uses the same save, swap and restore as the Z-score block, with the CCP
             ' values.
             If Dp.CCor <> 0 Then
                 SaveP1 = Dp.Scores.P1
                 SaveP2 = Dp.Scores.P2
-                SaveDelta = Dp.Scores.Delta
+                SaveDelta = Dp.Scores.ParamValue7
                 Dp.Scores.P1 = Dp.CCP1
                 Dp.Scores.P2 = Dp.CCP2
-                Dp.Scores.Delta = Dp.CCDelta
+                Dp.Scores.ParamValue7 = Dp.CCDelta
                 If Dp.PointProbs <> 0 Then
                     Call ProbabilityBounds.FillHypothesisResults(33, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                     Call ProbabilityBounds.FillHypothesisResults(51, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
@@ -1332,7 +1332,7 @@ LineDone:
                 End If
                 Dp.Scores.P1 = Dp.CCP1Alt
                 Dp.Scores.P2 = Dp.CCP2Alt
-                Dp.Scores.Delta = Dp.CCDeltaAlt
+                Dp.Scores.ParamValue7 = Dp.CCDeltaAlt
                 If Dp.PointProbs <> 0 Then
                     Call ProbabilityBounds.FillHypothesisResults(133, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                     Call ProbabilityBounds.FillHypothesisResults(151, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
@@ -1381,7 +1381,7 @@ LineDone:
                 End If
                 Dp.Scores.P1 = SaveP1
                 Dp.Scores.P2 = SaveP2
-                Dp.Scores.Delta = SaveDelta
+                Dp.Scores.ParamValue7 = SaveDelta
             End If
         End If
         ' AOCervSD runs after both swaps are undone, so it always sees the original P1, P2 and

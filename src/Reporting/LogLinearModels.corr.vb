@@ -4,8 +4,9 @@ Partial Module LogLinearModels
     ''' <summary>
     ''' The analysis record of the two-proportion procedures (Prop2Inference2014, Props2corr2014)
     ''' and of the report writers they hand it to (HypothesisReport, IntervalCalculator,
-    ''' ProbabilityBounds): the panel choices, counts, estimates, limits and test results, each
-    ''' member typed as those files write and read it.
+    ''' ProbabilityBounds), also each meta-analysis row's 2x2 data (MetaDataModel.RowItem.Loads):
+    ''' the panel choices, counts, estimates, limits and test results, each member typed as those
+    ''' files write and read it.
     ''' </summary>
     Public Structure AnalysisOptions
         Public AddFib As Double
