@@ -225,20 +225,20 @@ Partial Module LogLinearModels
         Public Cm2Label As String
         Public Cm3Label As String
         Public Cm4Label As String
-        Public cn2 As Integer
-        Public Col1Total As Integer
-        Public Col2Total As Integer
-        Public ColNumSkipped As Integer
-        Public Column1Proportion As Integer
-        Public Column1Total As Integer
-        Public Column2Total As Integer
+        Public cn2 As Double
+        Public Col1Total As Double
+        Public Col2Total As Double
+        Public ColNumSkipped As Double
+        Public Column1Proportion As Double
+        Public Column1Total As Double
+        Public Column2Total As Double
         Public ColumnLabel1 As String
         Public ColumnLabel2 As String
         Public ColumnPercentName As String
         Public ColumnPercentTitle As String
-        Public ColumnTotal0 As Integer
-        Public ColumnTotal1 As Integer
-        Public ColumnTotal2 As Integer
+        Public ColumnTotal0 As Double
+        Public ColumnTotal1 As Double
+        Public ColumnTotal2 As Double
         Public ComplementaryPercent As Double
         Public ComplementaryProportion As Double
         Public ComplementarySuccessPercent As Double
@@ -261,12 +261,12 @@ Partial Module LogLinearModels
         Public ContTotal As Double
         Public CoprLabel1 As String
         Public CoprLabel2 As String
-        Public Count1 As Integer
-        Public Count11 As Integer
-        Public Count12 As Integer
-        Public Count2 As Integer
-        Public Count21 As Integer
-        Public Count22 As Integer
+        Public Count1 As Double
+        Public Count11 As Double
+        Public Count12 As Double
+        Public Count2 As Double
+        Public Count21 As Double
+        Public Count22 As Double
         Public CountFormat As String
         Public cp() As CpRecord
         Public CumER As Double
@@ -329,10 +329,10 @@ Partial Module LogLinearModels
         Public FailureOrder As Double
         Public FailureValue As Double
         Public fd As Double
-        Public FitPage As Integer
+        Public FitPage As Double
         Public Fmt As String
         Public FooterTitle As String
-        Public FrameLines As Integer
+        Public FrameLines As Double
         Public FreqVarName As String
         Public GrandTotal As Double
         Public GridState As LogLinearModels.GridSearchState
@@ -350,7 +350,7 @@ Partial Module LogLinearModels
         Public HETitle2 As Double
         Public hj As Integer
         Public Ho1 As Double
-        Public HorizontalLines As Integer
+        Public HorizontalLines As Double
         Public HTypes() As AnalysisModels.HypoType
         Public Hyp As TslsDefinitions.P2ScoreType
         Public Hypo() As Double
@@ -365,7 +365,7 @@ Partial Module LogLinearModels
         Public IntervalOption As Integer
         Public inv14 As Double
         Public Komma As String
-        Public Landscape As Integer
+        Public Landscape As Double
         Public LevFreq As Double
         Public LevFreqCond As Double
         Public LevPerc As Double
@@ -389,7 +389,7 @@ Partial Module LogLinearModels
         Public LimitsMethod6 As EstimateTypes.ConLimType
         Public LimitsMethod9 As EstimateTypes.ConLimType
         Public List As Double
-        Public lj As Integer
+        Public lj As Double
         Public Loads As Double
         Public LowerTail As Double
         Public m11 As Double
@@ -484,35 +484,35 @@ Partial Module LogLinearModels
         Public mTestNS As Double
         Public mTestTOST As Double
         Public n As Integer
-        Public N1 As Integer
-        Public N11 As Integer
-        Public N12 As Integer
-        Public N1S As Integer
-        Public N2 As Integer
-        Public N21 As Integer
-        Public N22 As Integer
-        Public n2etLCL As Integer
-        Public n2etN As Integer
-        Public n2etR As Integer
-        Public n2etUCL As Integer
-        Public n2OneESneg As Integer
-        Public n2OneESpos As Integer
-        Public n2OneESzero As Integer
-        Public n2OneExtHiV As Integer
-        Public n2OneExtLoV As Integer
-        Public n2OneHA0p As Integer
-        Public n2OnePower As Integer
-        Public n2OnePowerFix As Integer
-        Public n2OneZ As Integer
-        Public N2S As Integer
-        Public n2SnLCL As Integer
-        Public n2SnN As Integer
-        Public n2SnNPV As Integer
-        Public n2SnR As Integer
-        Public n2SnS2 As Integer
-        Public n2SnUCL As Integer
-        Public Nb1 As Integer
-        Public Nb2 As Integer
+        Public N1 As Double
+        Public N11 As Double
+        Public N12 As Double
+        Public N1S As Double
+        Public N2 As Double
+        Public N21 As Double
+        Public N22 As Double
+        Public n2etLCL As Double
+        Public n2etN As Double
+        Public n2etR As Double
+        Public n2etUCL As Double
+        Public n2OneESneg As Double
+        Public n2OneESpos As Double
+        Public n2OneESzero As Double
+        Public n2OneExtHiV As Double
+        Public n2OneExtLoV As Double
+        Public n2OneHA0p As Double
+        Public n2OnePower As Double
+        Public n2OnePowerFix As Double
+        Public n2OneZ As Double
+        Public N2S As Double
+        Public n2SnLCL As Double
+        Public n2SnN As Double
+        Public n2SnNPV As Double
+        Public n2SnR As Double
+        Public n2SnS2 As Double
+        Public n2SnUCL As Double
+        Public Nb1 As Double
+        Public Nb2 As Double
         Public nChkHA1p As Double
         Public nChkHA2p As Double
         Public nChkHP0p As Double
@@ -569,9 +569,9 @@ Partial Module LogLinearModels
         Public NullValue As Double
         Public NumberFormat As String
         Public NumberOfComparisons As Integer
-        Public NumEff As Integer
-        Public NumEffB As Integer
-        Public NumEffPT As Integer
+        Public NumEff As Double
+        Public NumEffB As Double
+        Public NumEffPT As Double
         Public NumHyps As Integer
         Public Numler As String
         Public nzfixed As Double
@@ -625,14 +625,14 @@ Partial Module LogLinearModels
         Public ORL0 As Double
         Public ORL1 As Double
         Public ORU1 As Double
-        Public Other As Integer
+        Public Other As Double
         Public OverlapText As String
         Public P1 As Double
         Public P2 As Double
         Public p_cv As Double
         Public pA As Double
         Public pA_Diff As Double
-        Public PageBorder As Integer
+        Public PageBorder As Double
         Public PairsTitle As String
         Public Params As Reporting2.SimulationParams
         Public ParamValue1 As Double
@@ -662,7 +662,7 @@ Partial Module LogLinearModels
         Public PooledC As Double
         Public PooledD As Double
         Public PooledProportion As Double
-        Public PooledRisk As Integer
+        Public PooledRisk As Double
         Public PooledStdError As Double
         Public PreRIDString As String
         Public Primary As Double
@@ -671,23 +671,23 @@ Partial Module LogLinearModels
         Public PrintColumnPercents As Integer
         Public PrintDiagonals As Integer
         Public PrintDiagonalStatistics As Integer
-        Public PrintFlags As Integer
+        Public PrintFlags As Double
         Public PrintFrequencyTable As Integer
-        Public PrintHeader As Integer
+        Public PrintHeader As Double
         Public PrintHighLow As Integer
         Public PrintMissingDiverging As Integer
         Public PrintRowPercents As Integer
         Public PrintSummaryTables As Integer
         Public PrintTotalCounts As Integer
         Public PrintTotalPercents As Integer
-        Public PrintVerticalLines As Integer
-        Public Prob As Integer
+        Public PrintVerticalLines As Double
+        Public Prob As Double
         Public ProbabilityFormat As String
         Public ProbAsy As Double
         Public ProbKomma As String
-        Public ProfileShown0 As Integer
-        Public ProfileShown1 As Integer
-        Public ProfileShown2 As Integer
+        Public ProfileShown0 As Double
+        Public ProfileShown1 As Double
+        Public ProfileShown2 As Double
         Public ProfileTest As Double
         Public Proportion As Double
         Public Proportion1 As Double
@@ -712,12 +712,12 @@ Partial Module LogLinearModels
         Public RatioTest67 As TslsDefinitions.P2ScoreType
         Public RatioTest68 As TslsDefinitions.P2ScoreType
         Public ReplyLabel As String
-        Public ReportType As Integer
+        Public ReportType As Double
         Public Restrict As Double
         Public ResultsLabel As String
-        Public Risk0 As Integer
-        Public Risk1 As Integer
-        Public rnj As Integer
+        Public Risk0 As Double
+        Public Risk1 As Double
+        Public rnj As Double
         Public Row1Cell1 As Double
         Public Row1Cell2 As Double
         Public Row1Label As String
@@ -776,9 +776,9 @@ Partial Module LogLinearModels
         Public Section9 As Integer
         Public SelectedMethod As Integer
         Public Settings As SettingsRecord
-        Public Shape As Integer
+        Public Shape As Double
         Public Shift As Double
-        Public ShowAllLimits As Integer
+        Public ShowAllLimits As Double
         Public ShowAsymptotic As Integer
         Public ShowChart1 As Integer
         Public ShowChart2 As Integer
@@ -842,8 +842,8 @@ Partial Module LogLinearModels
         Public ShowLine97 As Integer
         Public ShowLine98 As Integer
         Public ShowLine99 As Integer
-        Public ShowLines As Integer
-        Public StartOrder As Integer
+        Public ShowLines As Double
+        Public StartOrder As Double
         Public StartY As Double
         Public StartZ As Double
         Public StatisticFormat As String
@@ -878,7 +878,7 @@ Partial Module LogLinearModels
         Public TotalTime2 As Double
         Public TotalTotal As Double
         Public TotN As Double
-        Public tp As Integer
+        Public tp As Double
         Public TProbLevel As Double
         Public TValue As Double
         Public TwoSided As Double
@@ -899,9 +899,9 @@ Partial Module LogLinearModels
         Public um_Estimate2_15 As Double
         Public um_Estimate2_8 As Double
         Public um_Estimate2_9 As Double
-        Public um_H0_analysis As Integer
-        Public um_H1_analysis As Integer
-        Public um_H2_analysis As Integer
+        Public um_H0_analysis As Double
+        Public um_H1_analysis As Double
+        Public um_H2_analysis As Double
         Public um_LabelText As String
         Public um_Number_of_Events_n1_s_t1_n1x As Double
         Public um_Number_of_Events_n1_t1_n1x As Double
@@ -913,7 +913,7 @@ Partial Module LogLinearModels
         Public um_Ruler As Reporting2.RulerType
         Public UnitSuffix As Double
         Public UpperTail As Double
-        Public VerticalLines As Integer
+        Public VerticalLines As Double
         Public VS As String
         Public WCm As String
         Public Wcm1 As String
@@ -941,8 +941,8 @@ Partial Module LogLinearModels
         Public ZValue As Double
 
         Public Structure CellCountsRecord
-            Public CountA As Integer
-            Public CountB As Integer
+            Public CountA As Double
+            Public CountB As Double
         End Structure
 
         Public Structure CpRecord
@@ -997,7 +997,7 @@ Partial Module LogLinearModels
         End Structure
 
         Public Structure InputsRecord
-            Public cn2 As Integer
+            Public cn2 As Double
             Public GrandTotal As Double
             Public Group1Count As Double
             Public Group1Rest As Double
@@ -1006,10 +1006,10 @@ Partial Module LogLinearModels
             Public Group2Rest As Double
             Public Group2Total As Double
             Public MaxN As Double
-            Public N11 As Integer
-            Public N12 As Integer
-            Public N21 As Integer
-            Public N22 As Integer
+            Public N11 As Double
+            Public N12 As Double
+            Public N21 As Double
+            Public N22 As Double
             Public NReps As Double
             Public ObsLine1 As Double
             Public ObsLine2 As Double
@@ -1024,7 +1024,7 @@ Partial Module LogLinearModels
             Public P22 As Double
             Public Restrict As Double
             Public ScanLimit As Double
-            Public StartOrder As Integer
+            Public StartOrder As Double
             Public Tolerance As Double
             Public TotalCount As Double
             Public X11 As Double
@@ -1043,15 +1043,15 @@ Partial Module LogLinearModels
 
         Public Structure SummaryRecord
             Public Alpha As Double
-            Public N11 As Integer
-            Public N12 As Integer
-            Public N21 As Integer
-            Public N22 As Integer
+            Public N11 As Double
+            Public N12 As Double
+            Public N21 As Double
+            Public N22 As Double
         End Structure
 
         Public Structure TestRecord
             Public Alpha As Double
-            Public Shape As Integer
+            Public Shape As Double
             Public X11 As Double
             Public X12 As Double
             Public X21 As Double
