@@ -861,7 +861,7 @@ Partial Module LogLinearModels
         Public TableTitle As String
         Public TabRuler As Reporting2.RulerType
         Public TDegreesOfFreedom As Double
-        Public test As TestRecord
+        Public test As Calculation.ResultRecord
         Public TestStatFormat As String
         Public TestVar As Double
         Public Timestep As Double
@@ -1047,15 +1047,6 @@ Partial Module LogLinearModels
             Public N12 As Double
             Public N21 As Double
             Public N22 As Double
-        End Structure
-
-        Public Structure TestRecord
-            Public Alpha As Double
-            Public Shape As Double
-            Public X11 As Double
-            Public X12 As Double
-            Public X21 As Double
-            Public X22 As Double
         End Structure
 
         Public Structure ZProbRecord

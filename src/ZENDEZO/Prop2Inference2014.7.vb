@@ -26,10 +26,10 @@ Partial Public NotInheritable Class Prop2Inference2014
 
                 ' The test record gets the adjusted counts, but Score, CI and Hyp below take the
                 ' raw Inputs.
-                .test.X11 = .X11
-                .test.X21 = .X21
-                .test.X12 = .X12
-                .test.X22 = .X22
+                .test.Cell11 = .X11
+                .test.Cell21 = .X21
+                .test.Cell12 = .X12
+                .test.Cell22 = .X22
 
 
             .Score.T = .Inputs
