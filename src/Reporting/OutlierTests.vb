@@ -94,10 +94,15 @@ XERROR:
     End Sub
 
     Private Function VariableName(ByVal varNo As Integer) As String
+        Return DisplayName(varNo, VariableLabelCode)
+    End Function
+
+    ''' <summary>A column's name as the reports show it, under the label setting of the sizes.</summary>
+    Friend Shared Function DisplayName(ByVal varNo As Integer, ByVal labelCode As Integer) As String
         Dim factor As Global.Reporting.Factors.FactorType
         factor.Var.VarNo = varNo
         CellClassifier.SetFactorDefaults(factor)
-        Return ProcDataHelpers.GetVarDisplayName(factor, VariableLabelCode, 0)
+        Return ProcDataHelpers.GetVarDisplayName(factor, labelCode, 0)
     End Function
 
     ''' <summary>
