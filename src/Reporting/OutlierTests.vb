@@ -97,6 +97,11 @@ XERROR:
         Return DisplayName(varNo, VariableLabelCode)
     End Function
 
+    ''' <summary>A sample of one group, named as the Deming report names a group.</summary>
+    Friend Shared Function GroupTitle(ByVal name As String, ByVal groupName As String, ByVal value As Object) As String
+        Return name & StringTable.ReadString(938334) & groupName & StringTable.ReadString(566560) & ListSamples.Quote(CStr(value), False)
+    End Function
+
     ''' <summary>A column's name as the reports show it, under the label setting of the sizes.</summary>
     Friend Shared Function DisplayName(ByVal varNo As Integer, ByVal labelCode As Integer) As String
         Dim factor As Global.Reporting.Factors.FactorType
@@ -146,8 +151,7 @@ XERROR:
                             Dim index As Integer = groupKeys.IndexOf(CStr(key)) + 1
                             If index = 0 Then
                                 groupKeys.Add(CStr(key))
-                                ' Group rows are named as the Deming report names a group.
-                                AddSample(responseName & StringTable.ReadString(938334) & groupName & StringTable.ReadString(566560) & ListSamples.Quote(CStr(key), False))
+                                AddSample(GroupTitle(responseName, groupName, key))
                                 index = SampleCount
                             End If
                             AddValue(index, CDbl(cell), row)

@@ -1,0 +1,192 @@
+Namespace Reporting
+''' <summary>
+''' Procedure 331 of the procedure window: the normality tests. Its panel (DialogPages, case 331)
+''' is the panel of the descriptive statistics (procedure 24) cut down, and its message table
+''' (MessageTable, set 331) is theirs: 1 the variables with the transformation 2 and its value 3
+''' (read together as ReferenceIntervals reads them), 4 to 8 the break variables (read as
+''' StemLeafClass reads them), 15 the width of the number formats and 42 and 43 the formats of the
+''' statistics and the probabilities (built as ReferenceIntervals builds them), 45 the normality
+''' tests, 48 the histogram (28, 29) and 49 the probability plot (24, 25). Each variable is tested
+''' in each break cell with the tests and the table of TwoSampleReport's normality section.
+''' </summary>
+Friend NotInheritable Class NormalityTestsType
+
+    Private PanelObjects() As Reporting2.PanelObjType
+    Private ReportPanel As ZENDEZO.PanelFrm
+    Private ReportObject As Reporting2.HeType
+    Private Messages() As String
+    Private Rulers(3) As Reporting2.RulerType
+    Private RulerCount As Integer
+    Private Sections() As Reporting2.SectionListType
+    Private StatFormat As String
+    Private ProbFormat As String
+    Private VariableLabelCode As Integer
+    Private FlagValue As Integer
+    Private Factors() As Factors.FactorType
+    Private NumFactors As Integer
+    Private BreakParms As Reporting2.BreakParmType
+    Private BreakFactors(5) As Factors.FactorType
+    Private BreakTable(,) As Object
+    Private ShowNormality As Integer
+    Private ShowHistogram As Integer
+    Private ShowProbPlot As Integer
+
+    Friend Sub RunNormalityTests(ByRef PNum As Integer, ByRef PList() As Reporting2.PanelObjType, ByRef PanelF1 As ZENDEZO.PanelFrm)
+        Dim plots As RegressionModule.WmfNameType
+        PanelObjects = PList
+        ReportPanel = PanelF1
+        AutoReportModule.InitRuler(ReportObject.TitleRuler)
+        ReDim Sections(1)
+        On Error GoTo XERROR
+        Cursor.Current = Cursors.WaitCursor
+        GlobalSettings.UpdateErrorCode = 0
+        MessageTable.LoadMessageTable(PNum, Messages)
+        Dim width As Integer = If(CInt(PanelObjects(15).V(0)) = 1, 0, 2)
+        StatFormat = ListSamples.BuildZeroPattern(CInt(PanelObjects(42).V(0)), width)
+        ProbFormat = ListSamples.BuildZeroPattern(CInt(PanelObjects(43).V(0)), width)
+        ListSamples.LoadDefaultSizes(VariableLabelCode, FlagValue)
+        ProcDataHelpers.InitializeFactors(PanelObjects(1).V(0), PanelObjects(3).V(0), PanelObjects(2).V(0), NumFactors, Factors)
+        If NumFactors <= 0 Then GoTo BAIL
+        If ProcDataHelpers.GetNonEmptyRowCount() <= 0 Then GoTo BAIL
+        ShowNormality = PanelObjects(45).V(0)
+        ShowHistogram = PanelObjects(48).V(0)
+        ShowProbPlot = PanelObjects(49).V(0)
+        StyleMapper.AppendLine(ReportPanel.RichTextBox_Notes, GlobalSettings.UpdateMessages(65))
+        AutoReportModule.ResetDocumentState(ReportObject)
+        AutoReportModule.ResetPageTitle(ReportObject.Ptt)
+        BreakParms.MaxBreaks = 5
+        For j As Integer = 1 To BreakParms.MaxBreaks
+            BreakFactors(j).Varin = SpecParser.ParseSingleIndex(0, PanelObjects(j + 3).V(0))
+        Next
+        CellClassifier.MLBreaks(BreakParms, BreakFactors, BreakTable, False, False, 0, True)
+        plots.AllocateWmfNames(2)
+        For f As Integer = 1 To NumFactors
+            For cell As Integer = 1 To Math.Max(1, If(BreakParms.NumVars = 0, 1, BreakParms.NumBreaks))
+                ChartHelpers.PollForCancel()
+                TestCell(f, cell, plots)
+            Next
+        Next
+        ' Histograms and probability plots are listed as TwoSampleReport lists them.
+        ListPlots(plots, 1, 750657)
+        ListPlots(plots, 2, 598701)
+        AutoReportModule.ReadSectionList(0, RulerCount, Sections, Messages)
+        ReportPanel.BuildProcSettingsReport(1, ReportObject)
+BAIL:
+        AutoReportModule.RestoreOutputView(True)
+        Cursor.Current = Cursors.Default
+        Exit Sub
+XERROR:
+        Cursor.Current = Cursors.Default
+        SeriesModule.ShowErrorMessage()
+        Resume BAIL
+    End Sub
+
+    Private Sub ListPlots(ByRef plots As RegressionModule.WmfNameType, ByVal index As Integer, ByVal titleId As Integer)
+        With plots.Wmf(index)
+            If .NumPlots > 0 Then
+                ReportObject.FirstSectionTitle = 1
+                AutoReportModule.SyncState(.NumPlots, StringTable.ReadString(titleId), 2, 3, 9, .WmfName, RulerCount, Messages, Rulers, Sections, ReportObject)
+            End If
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Reads the values of one variable in one break cell (the rows that pass the filter, hold a
+    ''' value, and whose break values are those of the cell), then tests and draws them.
+    ''' </summary>
+    Private Sub TestCell(ByVal f As Integer, ByVal cell As Integer, ByRef plots As RegressionModule.WmfNameType)
+        Dim values As New List(Of Double)
+        Dim column As Values.ValueType = Factors(f).Var
+        Dim rowCount As Integer = ProcDataHelpers.GetNonEmptyRowCount()
+        Dim name As String = OutlierTests.DisplayName(column.VarNo, VariableLabelCode)
+        For i As Integer = 1 To BreakParms.NumVars
+            name = OutlierTests.GroupTitle(name, BreakFactors(i).VarName, BreakTable(i, cell))
+        Next
+        For row As Integer = 1 To rowCount
+            If row Mod 1000 = 0 Then ChartHelpers.PollForCancel()
+            If FilterEvaluator.CanShowRow(row, True) AndAlso InCell(row, cell) Then
+                column.Row = row
+                Dim value As Object = ProcDataHelpers.GetSheetValue(column)
+                If Not column.IsMissing Then values.Add(CDbl(value))
+            End If
+        Next
+        Dim n As Integer = values.Count
+        If n < 1 Then Exit Sub
+        Dim sample(n) As Double
+        values.CopyTo(sample, 1)
+        If ShowNormality <> 0 Then
+            Dim normTest As NormalityTests.NormTestType
+            Dim sw, swProb As Double
+            ComputeNormality(n, sample, normTest, sw, swProb, ReportPanel)
+            WriteNormality(name, normTest, sw, swProb)
+        End If
+        If ShowHistogram <> 0 Then
+            plots.IdWmf = 1
+            With plots.Wmf(1)
+                PlotRenderer2.ShowHistogram("", PanelObjects(28).V(0), CInt(PanelObjects(29).V(0)), PanelObjects(28).PlotSubType, .NumPlots, .WmfName, n, sample, StringTable.ReadString(943908) & name, name, ReportPanel, column.VarNo)
+            End With
+        End If
+        If ShowProbPlot <> 0 Then
+            plots.IdWmf = 2
+            With plots.Wmf(2)
+                PlotRenderer2.ShowProbPlot(PanelObjects(24), PanelObjects(25), VariableLabelCode, .NumPlots, .WmfName, n, sample, name, ReportPanel, 1, 0.0#, column.VarNo)
+            End With
+        End If
+    End Sub
+
+    ''' <summary>Whether the row's break values are those of the cell; without break variables every row is in.</summary>
+    Private Function InCell(ByVal row As Integer, ByVal cell As Integer) As Boolean
+        For i As Integer = 1 To BreakParms.NumVars
+            Dim breakValue As Values.ValueType = BreakFactors(i).Var
+            breakValue.Row = row
+            Dim value As Object = ProcDataHelpers.GetSheetValue(breakValue)
+            If breakValue.IsMissing Then Return False
+            If CStr(value) <> CStr(BreakTable(i, cell)) Then Return False
+        Next
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' The tests of TwoSampleReport's normality section on values(1..n): the moment tests of
+    ''' skewness, kurtosis and both together, and the Shapiro-Wilk test of the sorted values.
+    ''' </summary>
+    Friend Shared Sub ComputeNormality(ByVal n As Integer, ByRef values() As Double, ByRef normTest As NormalityTests.NormTestType, ByRef sw As Double, ByRef swProb As Double, ByRef panel As ZENDEZO.PanelFrm)
+        Dim moments() As Double
+        Dim momentMeans() As Double
+        Dim errorCode As Integer
+        Dim mean As Double
+        For i As Integer = 1 To n
+            mean += values(i)
+        Next
+        mean /= n
+        CriticalValueTable.ResetOmnibusResult(normTest)
+        normTest.MaxMoments = 4
+        normTest.SkewnessB1Z = 0.0#
+        normTest.B2prob = 1.0#
+        MultiGroupAnalysis.ComputeSeriesSums(CDbl(n), values, mean, normTest.MaxMoments, moments, momentMeans, panel)
+        CriticalValueTable.ComputeMomentTests(CDbl(n), moments, momentMeans, normTest)
+        Dim sorted() As Double = DirectCast(values.Clone, Double())
+        ArraySorter.SortLeadingDoubles(n, sorted)
+        ShapiroWilk.Compute(n, sorted, sw, swProb, errorCode)
+    End Sub
+
+    ''' <summary>
+    ''' TwoSampleReport's normality table: test, value and probability a row. The panel of this
+    ''' procedure gives no level to judge the tests at, so the decision column is left out.
+    ''' </summary>
+    Private Sub WriteNormality(ByVal name As String, ByRef normTest As NormalityTests.NormTestType, ByVal sw As Double, ByVal swProb As Double)
+        AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1398791) & name, 0, ReportObject)
+        AutoReportModule.Invoke(StringTable.ReadString(623702), 0, StringTable.ReadString(830729), 0, StringTable.ReadString(870809), 0, ReportObject)
+        WriteRow(918330, sw, swProb)
+        WriteRow(423334, normTest.SkewnessB1Z, normTest.Sb1Prob)
+        WriteRow(423351, normTest.KurtosisB2Z, normTest.B2prob)
+        WriteRow(1002449, normTest.OmniK, normTest.OmniProb)
+        AutoReportModule.ApplyKeepTogetherLayout(ReportObject, MatrixPrintHelpers.Defaults.Center, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
+    End Sub
+
+    Private Sub WriteRow(ByVal labelId As Integer, ByVal statistic As Double, ByVal probability As Double)
+        AutoReportModule.AppendValues(StringTable.ReadString(labelId), 0, ListSamples.FormatNumberValue(statistic, StatFormat), 2, ListSamples.FormatNumberValue(probability, ProbFormat), 2, ReportObject, "", 0)
+    End Sub
+
+End Class
+End Namespace
