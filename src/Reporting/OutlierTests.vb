@@ -224,6 +224,8 @@ XERROR:
             Outlier.MaxOutliers = Math.Min(CInt(Int(MaxPercent / 100 * n)), MaxCount)
             If Outlier.MaxOutliers < 1 Then Outlier.MaxOutliers = 1
             If Outlier.MaxOutliers > n Then Outlier.MaxOutliers = n
+            ' The statistic's t has N - 2 degrees of freedom, so a step needs three values left.
+            If Outlier.MaxOutliers > n - 2 Then Outlier.MaxOutliers = n - 2
             Dim stepValues(Outlier.MaxOutliers), stepStats(Outlier.MaxOutliers), stepProbs(Outlier.MaxOutliers), stepRows(Outlier.MaxOutliers) As Double
             Dim workValues() As Double = DirectCast(values.Clone, Double())
             Dim workRows() As Double = DirectCast(SampleRows(sample).Clone, Double())
@@ -231,7 +233,13 @@ XERROR:
             Dim removed As Integer
             Dim significant As Integer = 0
             For stepNo As Integer = 1 To Outlier.MaxOutliers
+                ' GrubbsCalc names no value when the values left are all equal; the steps end there.
+                removed = 0
                 ZENDEZO.OutlierTestsSubs.GrubbsCalc(Outlier.HypoType, remaining, workValues, stepValues(stepNo), stepStats(stepNo), stepProbs(stepNo), removed)
+                If removed = 0 Then
+                    ReDim Preserve stepValues(stepNo - 1), stepStats(stepNo - 1), stepProbs(stepNo - 1), stepRows(stepNo - 1)
+                    Exit For
+                End If
                 stepRows(stepNo) = workRows(removed)
                 If stepProbs(stepNo) < Outlier.Alpha Then significant = stepNo
                 ' The row numbers go through the same removal as the values.
