@@ -49,7 +49,6 @@ Friend NotInheritable Class OutlierTests
         On Error GoTo XERROR
         Cursor.Current = Cursors.WaitCursor
         GlobalSettings.UpdateErrorCode = 0
-        FieldWidth = 2
         NumberFormat = ListSamples.BuildPatternForLevel(PanelObjects(35).V(0), FieldWidth)
         DecimalFormat = ListSamples.BuildPatternForLevel(PanelObjects(32).V(0), FieldWidth)
         StatFormat = ListSamples.BuildPatternForLevel(PanelObjects(34).V(0), FieldWidth)
