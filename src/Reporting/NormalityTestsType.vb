@@ -98,7 +98,8 @@ XERROR:
         Dim values As New List(Of Double)
         Dim column As Values.ValueType = Factors(f).Var
         Dim rowCount As Integer = ProcDataHelpers.GetNonEmptyRowCount()
-        Dim name As String = OutlierTests.DisplayName(column.VarNo, VariableLabelCode)
+        ' The name carries the transformation, as InitializeFactors names the variable.
+        Dim name As String = ProcDataHelpers.GetVarDisplayName(Factors(f), VariableLabelCode, 0)
         For i As Integer = 1 To BreakParms.NumVars
             name = OutlierTests.GroupTitle(name, BreakFactors(i).VarName, BreakTable(i, cell))
         Next
