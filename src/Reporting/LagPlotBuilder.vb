@@ -50,12 +50,8 @@ Friend NotInheritable Class LagPlotBuilder
             ChartHelpers.PollForCancel()
             DrawVariable(varList(v), labelColumn, lag, rowCount, plots)
         Next
-        With plots.Wmf(1)
-            If .NumPlots > 0 Then
-                ReportObject.FirstSectionTitle = 1
-                AutoReportModule.SyncState(.NumPlots, StringTable.ReadString(727207), 2, 79, 1, .WmfName, RulerCount, Messages, Rulers, Sections, ReportObject)
-            End If
-        End With
+        ' Listed as the paired t-test lists its scatter plots, under the panel's heading of the plot.
+        NormalityTestsType.ListPlotSection(plots.Wmf(1), StringTable.ReadString(727207), 79, 1, RulerCount, Messages, Rulers, Sections, ReportObject)
         AutoReportModule.ReadSectionList(0, RulerCount, Sections, Messages)
         ReportPanel.BuildProcSettingsReport(1, ReportObject)
 BAIL:

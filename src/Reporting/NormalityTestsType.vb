@@ -82,12 +82,15 @@ XERROR:
     End Sub
 
     Private Sub ListPlots(ByRef plots As RegressionModule.WmfNameType, ByVal index As Integer, ByVal titleId As Integer)
-        With plots.Wmf(index)
-            If .NumPlots > 0 Then
-                ReportObject.FirstSectionTitle = 1
-                AutoReportModule.SyncState(.NumPlots, StringTable.ReadString(titleId), 2, 3, 9, .WmfName, RulerCount, Messages, Rulers, Sections, ReportObject)
-            End If
-        End With
+        ListPlotSection(plots.Wmf(index), StringTable.ReadString(titleId), 3, 9, RulerCount, Messages, Rulers, Sections, ReportObject)
+    End Sub
+
+    ''' <summary>Lists the plots drawn into one file list as a section of the report, as TwoSampleReport lists them.</summary>
+    Friend Shared Sub ListPlotSection(ByRef files As RegressionModule.WmfType, ByVal title As String, ByVal second As Integer, ByVal third As Integer, ByRef rulerCount As Integer, ByRef messages() As String, ByRef rulers() As Reporting2.RulerType, ByRef sections() As Reporting2.SectionListType, ByRef report As Reporting2.HeType)
+        If files.NumPlots > 0 Then
+            report.FirstSectionTitle = 1
+            AutoReportModule.SyncState(files.NumPlots, title, 2, second, third, files.WmfName, rulerCount, messages, rulers, sections, report)
+        End If
     End Sub
 
     ''' <summary>

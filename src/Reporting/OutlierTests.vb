@@ -73,13 +73,7 @@ Friend NotInheritable Class OutlierTests
             ChartHelpers.PollForCancel()
             WriteSample(sample, plots)
         Next
-        ' The probability plots are listed as TwoSampleReport lists them.
-        With plots.Wmf(1)
-            If .NumPlots > 0 Then
-                ReportObject.FirstSectionTitle = 1
-                AutoReportModule.SyncState(.NumPlots, StringTable.ReadString(598701), 2, 3, 9, .WmfName, RulerCount, Messages, Rulers, Sections, ReportObject)
-            End If
-        End With
+        NormalityTestsType.ListPlotSection(plots.Wmf(1), StringTable.ReadString(598701), 3, 9, RulerCount, Messages, Rulers, Sections, ReportObject)
         AutoReportModule.ReadSectionList(0, RulerCount, Sections, Messages)
         ReportPanel.BuildProcSettingsReport(1, ReportObject)
 BAIL:
