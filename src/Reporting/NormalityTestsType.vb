@@ -40,7 +40,7 @@ Friend NotInheritable Class NormalityTestsType
         On Error GoTo XERROR
         Cursor.Current = Cursors.WaitCursor
         GlobalSettings.UpdateErrorCode = 0
-        MessageTable.LoadMessageTable(PNum, Messages)
+        StringTables2.LoadStringTable(PNum, Messages)
         Dim width As Integer = If(CInt(PanelObjects(15).V(0)) = 1, 0, 2)
         StatFormat = ListSamples.BuildZeroPattern(CInt(PanelObjects(42).V(0)), width)
         ProbFormat = ListSamples.BuildZeroPattern(CInt(PanelObjects(43).V(0)), width)

@@ -1655,6 +1655,13 @@ Namespace Reporting
             ErrorTable.LoadErrorStrings(tableId, text)
             MessageTables.LoadMessages(tableId, text)
             MessageTable2.LoadMessages(tableId, text)
+            MessageTable.LoadMessageTable(tableId, text)
+            MessageTableLoader.LoadMessageTable(tableId, text)
+            MessageTables2.LoadTable(tableId, text)
+            ResourceTable.LoadTable(tableId, text)
+            StringTable2.LoadStrings(tableId, text)
+            ResourceTableTwo.LoadSecondStringBlock(tableId, text)
+            ResourceTableThree.LoadSmallStringBlock(tableId, text)
         End Sub
     End Module
 End Namespace
