@@ -566,6 +566,78 @@ Friend Module ClusterAnalysis
     End Sub
 
     ''' <summary>
+    ''' Heat maps of the analysed correlation matrix, one for each kind ticked on the panel (dimSign:
+    ''' 1 the correlations, 2 their magnitudes, 3 their squares; check boxes 141, 142 and 144 with their
+    ''' plot settings in 145/146, 148/149 and 176/177). The panel block is the correlation procedure's
+    ''' heat-map block moved up by 100 (the same controls and strings), so its slots are mapped onto the
+    ''' dendrogram panel as CorrelationAnalysis.MapPanelObjects maps that procedure's, and the work is
+    ''' handed on to CorrelationAnalysis.LoadDendrogramSettings, DendrogramHelpers.PopulateDendrogramParameters
+    ''' (clustering and drawing) and CorrelationAnalysis.WriteDendrogram, as DendrogramReportBuilder writes
+    ''' a double dendrogram. The matrix is symmetric, so only the row dendrogram's tables are written.
+    ''' </summary>
+    Public Sub WriteHeatMapReport(ByRef numDimSign As Integer,
+                                  ByRef dimSign() As Integer,
+                                  ByRef objs() As Reporting2.PanelObjType,
+                                  ByRef count As Integer,
+                                  ByRef labels() As String,
+                                  ByRef matrix(,) As Double,
+                                  ByRef report As Reporting2.HeType,
+                                  ByRef panelForm As ZENDEZO.PanelFrm)
+
+        Dim checkSlots() As Integer = {0, 141, 142, 144}
+        Dim plotSlots() As Integer = {0, 145, 148, 176}
+        Dim sharedSlots(,) As Integer = {{16, 116}, {18, 12}, {19, 119}, {20, 120}, {21, 121}, {22, 122}, {23, 123},
+                                         {30, 131}, {40, 140}, {43, 43}, {56, 47}, {79, 179}}
+        Dim corrMat As RegressionUtilities.CorrMatType
+        Dim titles(43) As String
+        Dim record, position, i, j, s, kind As Integer
+
+        ' The correlations in the packed lower triangle that LoadDendrogramSettings reads.
+        corrMat.NumXVars = count
+        ReDim corrMat.Collab(count)
+        MatrixPrintHelpers.MapTriangularIndex(count, count, record, position)
+        ReDim corrMat.CorrP(record, 32001)
+        For i = 1 To count
+            corrMat.Collab(i) = labels(i)
+            For j = 1 To i
+                MatrixPrintHelpers.MapTriangularIndex(i, j, record, position)
+                corrMat.CorrP(record, position) = matrix(i, j)
+            Next j
+        Next i
+
+        For s = 1 To numDimSign
+            kind = dimSign(s)
+            Dim panel(104) As Reporting2.PanelObjType
+            For i = 0 To sharedSlots.GetUpperBound(0)
+                panel(sharedSlots(i, 0)) = CType(ChartHelpers.DeepCloneObject(objs(sharedSlots(i, 1))), Reporting2.PanelObjType)
+            Next i
+            panel(2) = CType(ChartHelpers.DeepCloneObject(objs(checkSlots(kind))), Reporting2.PanelObjType)
+            panel(2).V(0) = kind - 1
+            panel(41) = CType(ChartHelpers.DeepCloneObject(objs(checkSlots(kind))), Reporting2.PanelObjType)
+            panel(45) = CType(ChartHelpers.DeepCloneObject(objs(plotSlots(kind))), Reporting2.PanelObjType)
+            panel(46) = CType(ChartHelpers.DeepCloneObject(objs(plotSlots(kind) + 1)), Reporting2.PanelObjType)
+
+            Dim dendro() As AnalysisModels.DblDendro1Type = Nothing
+            Dim clusters(0) As AnalysisModels.ClusterData
+            AxisScaling2.InitPercentileArrays(2, dendro)
+            ReDim dendro(0).Ruler(10)
+            CorrelationAnalysis.LoadDendrogramSettings(1, panel, corrMat, dendro, clusters, report, panelForm)
+            DendrogramHelpers.PopulateDendrogramParameters(panel, dendro, clusters, panelForm)
+            ChartHelpers.PollForCancel()
+
+            If dendro(0).NumHeatMaps > 0 Then
+                AutoReportModule.WriteSectionList(20, 20, dendro(1).SectionCount, dendro(1).SectionList)
+                report.FirstSectionTitle = 1
+                AutoReportModule.SyncState(dendro(0).NumHeatMaps, StringTable.ReadString(700783), 1, 1, 1, dendro(1).WmfName, dendro(1).SectionCount, titles, dendro(1).Ruler, dendro(1).SectionList, report)
+            End If
+            If dendro(1).ShowClusters = 1 Then CorrelationAnalysis.WriteDendrogram(2, 0, titles, dendro(1), report)
+            If dendro(1).ShowLinkages = 1 Then CorrelationAnalysis.WriteDendrogram(3, 0, titles, dendro(1), report)
+            If dendro(1).ShowDistances = 1 Then CorrelationAnalysis.WriteDendrogram(4, 0, titles, dendro(1), report)
+        Next s
+
+    End Sub
+
+    ''' <summary>
     ''' Score of one row on component ColumnIndex: the row's deviations from the means, divided
     ''' by the standard deviations when correlations were analysed (Options.Mode 1), weighted by
     ''' column ColumnIndex of the scoring matrix.

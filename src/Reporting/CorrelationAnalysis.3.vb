@@ -188,7 +188,7 @@ Partial Friend NotInheritable Class CorrelationAnalysis
       End Select
    End Sub
 
-   Private Sub LoadDendrogramSettings(ByVal corrType As Integer, ByVal panel() As Reporting2.PanelObjType, ByVal corrMat As RegressionUtilities.CorrMatType, ByRef dendro() As AnalysisModels.DblDendro1Type, ByRef clusters() As AnalysisModels.ClusterData, ByRef report As Reporting2.HeType, ByRef panelForm As ZENDEZO.PanelFrm)
+   Friend Shared Sub LoadDendrogramSettings(ByVal corrType As Integer, ByVal panel() As Reporting2.PanelObjType, ByVal corrMat As RegressionUtilities.CorrMatType, ByRef dendro() As AnalysisModels.DblDendro1Type, ByRef clusters() As AnalysisModels.ClusterData, ByRef report As Reporting2.HeType, ByRef panelForm As ZENDEZO.PanelFrm)
       dendro(0).NumVars = corrMat.NumXVars
       clusters(0).ColTotal = corrMat.NumXVars
       clusters(0).RowTotal = corrMat.NumXVars
