@@ -313,9 +313,9 @@ Friend Module ClusterAnalysis
     ''' <summary>
     ''' Eigen decomposition of the matrix analysed (MatrixPrintHelpers.EigenDecomposition):
     ''' eigenvalues in descending order into Weights, eigenvectors in the columns of
-    ''' SecondaryMatrix. In the factor mode (Stages 1) the diagonal first takes the communalities
-    ''' 1 - ObservedCounts that the iterations ended with. TableType -1: no variables or a result
-    ''' that is not a number.
+    ''' SecondaryMatrix. In the factor mode (Stages 1) XMatrix still holds the communalities of the
+    ''' last iteration on its diagonal, so the loadings are those of the converged extraction.
+    ''' TableType -1: no variables or a result that is not a number.
     ''' </summary>
     Public Sub InitializeCovarianceMatrices(ByRef Options As GroupSequentialModule.DendrogramContext,
                                             ByRef TableType As Integer,
@@ -333,12 +333,6 @@ Friend Module ClusterAnalysis
         If p < 1 Then
             TableType = -1
             Exit Sub
-        End If
-
-        If Options.Stages = 1 Then
-            For i = 1 To p
-                XMatrix(i, i) = 1.0# - ObservedCounts(i)
-            Next i
         End If
 
         ReDim Weights(p)
