@@ -96,12 +96,10 @@ Friend NotInheritable Class TTestMarginReport
         TestForm = form
         AutoReportModule.InitRuler(ReportObject.TitleRuler)
         ReDim Sections(1)
-        ' No string table of the program covers these procedure ids, so the notes and section
-        ' names read from Messages stay empty.
-        ReDim Messages(95)
         On Error GoTo XERROR
         Cursor.Current = Cursors.WaitCursor
         GlobalSettings.UpdateErrorCode = 0
+        StringTables2.LoadStringTable(PNum, Messages)
         NumberFormat = ListSamples.BuildPatternForLevel(PanelObjects(7).V(0), FieldWidth)
         DecimalFormat = ListSamples.BuildPatternForLevel(PanelObjects(8).V(0), FieldWidth)
         ZeroFormat = ListSamples.BuildPatternForLevel(PanelObjects(9).V(0), FieldWidth)
