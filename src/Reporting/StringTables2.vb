@@ -1662,6 +1662,7 @@ Namespace Reporting
             StringTable2.LoadStrings(tableId, text)
             ResourceTableTwo.LoadSecondStringBlock(tableId, text)
             ResourceTableThree.LoadSmallStringBlock(tableId, text)
+            StringTables3.FillMessageTable(tableId, text)
         End Sub
     End Module
 End Namespace
