@@ -140,6 +140,12 @@ L2:     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Defau
             ListSamples.AppendPanelPadding(35, _panelObjects, .FmtRatio)
             ListSamples.AppendPanelPadding(85, _panelObjects, .FmtChi2)
 
+            ' The titles of the three curves, as the survival plot window captions them by kind
+            ' and WeibullReportWriter titles the same three curves.
+            SpecParser.ParseDistTitle("", .LSurvival, StringTable.ReadString(225716))
+            SpecParser.ParseDistTitle("", .LHazardFunction, StringTable.ReadString(226341))
+            SpecParser.ParseDistTitle("", .LHazardRate, StringTable.ReadString(226861))
+
             ' The overall extremes are only ever widened by the rows, so they start at the
             ' opposite ends, as SummarizeGroups starts each group's.
             .TMin = 1.7E+308
@@ -251,8 +257,9 @@ L2:     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Defau
     ''' <summary>
     ''' Survival (check box 64, plot command 45), cumulative hazard (65, 49) and hazard rate (21,
     ''' 53) plots, drawn for all groups together (check box 24) and one group at a time (25), as
-    ''' WeibullReportWriter draws its curves from the same slots; each kind's pages are listed
-    ''' under the label of its check box.
+    ''' WeibullReportWriter draws its survival, cumulative hazard and hazard curves from the same
+    ''' slots; each kind's pages are listed under the label of its check box, as Weibull's hazard
+    ''' pages are.
     ''' </summary>
     Private Sub WritePlots()
         If CInt(_panelObjects(24).V(0)) = 0 And CInt(_panelObjects(25).V(0)) = 0 Then Exit Sub
@@ -277,8 +284,16 @@ L2:     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Defau
         Next
 
         Dim labels As LegendStructures.LabelSubstitutesType
+        Select Case kind
+            Case KMPlotFileModule.PlotKind.NoElement
+                labels.LabelY = _km.LSurvival.Label
+            Case KMPlotFileModule.PlotKind.HeaderText
+                labels.LabelY = _km.LHazardFunction.Label
+            Case Else
+                labels.LabelY = _km.LHazardRate.Label
+        End Select
+        labels.LabelT = labels.LabelY
         labels.LabelX = _km.TimeName
-        labels.LabelT = StringTable.ReadString(titleId)
         If _km.GroupPos > 0 Then labels.GroupLabel = _km.GroupName
         labels.LoadVariableInfo(_km.TimeVar, 0, 0)
 
