@@ -12,10 +12,10 @@ Partial Friend Module ComplianceUpdater
             Case ComplianceKind.Full, ComplianceKind.Trial, ComplianceKind.Expired, ComplianceKind.Demo
                 AppHost.Forms.GetGrdForm().RefreshStatus()
                 GlobalSettings.LastOutputForm.UpdateWindowTitle()
-                Select Case GlobalSettings.CurrentProjectInfo.Compliance.DataKind
+                Select Case GlobalSettings.CurrentProjectInfo.Edition.DataKind
                     ' Full never reaches the registration prompt.
                     Case ComplianceKind.Trial, ComplianceKind.Expired, ComplianceKind.Demo
-                        If Not GlobalSettings.CurrentProjectInfo.Compliance.IsRegistered Then
+                        If Not GlobalSettings.CurrentProjectInfo.Edition.IsRegistered Then
                             Dim forms As AppHost.FormFactory = AppHost.Forms
                             Dim registrationForm As Form = forms.GetRegistrationForm()
                             ChartHelpers.CenterFormOnScreen(registrationForm)

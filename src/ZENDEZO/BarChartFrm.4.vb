@@ -28,7 +28,7 @@ Partial Public NotInheritable Class BarChartFrm
         _isLoading = 1
         BoxPlot.SPL.Formtype = FormType
 
-        SaveButton2.Visible = GlobalSettings.CurrentProjectInfo.LicenseType = Licensing.myLicense.Test
+        SaveButton2.Visible = GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test
         RangeSolver.ShowWaitCursor()
 
         ShowLegendCheckBox2.Checked = GlobalSettings.ShowLegend

@@ -102,7 +102,7 @@ Partial Public NotInheritable Class GrdFrm
         AddHandler OrangeButtonOne.Click, AddressOf OnToolbarButtonClick
 
         ' The purchase button is shown only when the edition is not registered.
-        GetOrangeButton2().Visible = Not GlobalSettings.CurrentProjectInfo.IsRegistered
+        GetOrangeButton2().Visible = Not GlobalSettings.CurrentProjectInfo.IsActive
         GetOrangeButton2().Image = ImageFactory.ScaleImage(GetOrangeButton2().Image, 1, True)
         OrangeButton1.Image = ImageFactory.ScaleImage(OrangeButton1.Image, 1, True)
         AddHandler GetOrangeButton2().Click, AddressOf OnToolbarButtonClick

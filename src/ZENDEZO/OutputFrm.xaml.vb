@@ -36,7 +36,7 @@ Partial Public NotInheritable Class OutputFrm
         imagef = textControl1.Images.GetItem()
         ' In this edition the PNG rendered by WriteNewEMFImage is shown, named by swapping the
         ' last four characters for "Idr.png".
-        If Licensing.myLicense.Test = GlobalSettings.CurrentProjectInfo.Demo And GlobalSettings.MaxFontCount = 1 Then
+        If Licensing.myLicense.Test = GlobalSettings.CurrentProjectInfo.License And GlobalSettings.MaxFontCount = 1 Then
             Dim FileNameConverted As String
             FileNameConverted = imagef.FileName
             FileNameConverted = Microsoft.VisualBasic.Left(FileNameConverted, FileNameConverted.Length - 4)
@@ -590,7 +590,7 @@ MM12:
             Dim MF As New System.Drawing.Imaging.Metafile(NewImage)
             AddNewImage.FilterIndex = 7 '   7 is EMF.
             Dim FltA As Boolean = textControl1.Images.Add(AddNewImage, location)
-            If Licensing.myLicense.Test = GlobalSettings.CurrentProjectInfo.Demo And GlobalSettings.MaxFontCount = 1 Then
+            If Licensing.myLicense.Test = GlobalSettings.CurrentProjectInfo.License And GlobalSettings.MaxFontCount = 1 Then
                 Dim FileNameConverted As String
                 ' For example, "chart.emf" becomes "chartIdr.png". The metafile is drawn onto a
                 ' bitmap of its own width and height, and the image then refers to that PNG.

@@ -9,7 +9,7 @@ Partial Public NotInheritable Class QCPlotFrm
         _isLoading = 1
         PlotInput.SPL.Formtype = LineVariant
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
-        Button47.Visible = GlobalSettings.CurrentProjectInfo.LicenseMode = Licensing.myLicense.Test
+        Button47.Visible = GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test
         NoUIChkBx.Checked = GlobalSettings.ShowLegend
         Dim bytes As Boolean = GlobalSettings.ShowLegend
         ChartHelpers.ApplyPictureDisplayMode(bytes, CovarianceBoxPB, 0)
