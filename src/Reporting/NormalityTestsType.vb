@@ -93,36 +93,18 @@ XERROR:
         End If
     End Sub
 
-    ''' <summary>
-    ''' Reads the values of one variable in one break cell (the rows that pass the filter, hold a
-    ''' value, and whose break values are those of the cell), then tests and draws them.
-    ''' </summary>
+    ''' <summary>Tests and draws the values of one variable in one break cell.</summary>
     Private Sub TestCell(ByVal f As Integer, ByVal cell As Integer, ByRef plots As RegressionModule.WmfNameType)
-        Dim values As New List(Of Double)
         Dim column As Values.ValueType = Factors(f).Var
-        Dim rowCount As Integer = ProcDataHelpers.GetNonEmptyRowCount()
-        ' The name carries the transformation, as InitializeFactors names the variable.
-        Dim name As String = ProcDataHelpers.GetVarDisplayName(Factors(f), VariableLabelCode, 0)
-        For i As Integer = 1 To BreakParms.NumVars
-            name = OutlierTests.GroupTitle(name, BreakFactors(i).VarName, BreakTable(i, cell))
-        Next
-        For row As Integer = 1 To rowCount
-            If row Mod 1000 = 0 Then ChartHelpers.PollForCancel()
-            If FilterEvaluator.CanShowRow(row, True) AndAlso InCell(row, cell) Then
-                column.Row = row
-                Dim value As Object = ProcDataHelpers.GetSheetValue(column)
-                If Not column.IsMissing Then values.Add(CDbl(value))
-            End If
-        Next
-        Dim n As Integer = values.Count
+        Dim name As String = CellName(Factors(f), VariableLabelCode, BreakParms, BreakFactors, BreakTable, cell)
+        Dim sample() As Double = CellValues(column, cell, BreakParms, BreakFactors, BreakTable)
+        Dim n As Integer = sample.Length - 1
         If n < 1 Then Exit Sub
-        Dim sample(n) As Double
-        values.CopyTo(sample, 1)
         If ShowNormality <> 0 Then
             Dim normTest As NormalityTests.NormTestType
             Dim sw, swProb As Double
             ComputeNormality(n, sample, normTest, sw, swProb, ReportPanel)
-            WriteNormality(name, normTest, sw, swProb)
+            WriteNormality(name, normTest, sw, swProb, StatFormat, ProbFormat, ReportObject)
         End If
         If ShowHistogram <> 0 Then
             plots.IdWmf = 1
@@ -138,14 +120,43 @@ XERROR:
         End If
     End Sub
 
+    ''' <summary>The name of a variable in a break cell: the variable (with its transformation, as InitializeFactors names it), then each break variable and its value.</summary>
+    Friend Shared Function CellName(ByRef factor As Factors.FactorType, ByVal labelCode As Integer, ByRef breakParms As Reporting2.BreakParmType, ByRef breakFactors() As Factors.FactorType, ByRef breakTable(,) As Object, ByVal cell As Integer) As String
+        Dim name As String = ProcDataHelpers.GetVarDisplayName(factor, labelCode, 0)
+        For i As Integer = 1 To breakParms.NumVars
+            name = OutlierTests.GroupTitle(name, breakFactors(i).VarName, breakTable(i, cell))
+        Next
+        Return name
+    End Function
+
+    ''' <summary>
+    ''' The values of one variable in one break cell (the rows that pass the filter, hold a value,
+    ''' and whose break values are those of the cell), from index 1; index 0 stays unused.
+    ''' </summary>
+    Friend Shared Function CellValues(ByRef column As Values.ValueType, ByVal cell As Integer, ByRef breakParms As Reporting2.BreakParmType, ByRef breakFactors() As Factors.FactorType, ByRef breakTable(,) As Object) As Double()
+        Dim values As New List(Of Double)
+        Dim rowCount As Integer = ProcDataHelpers.GetNonEmptyRowCount()
+        For row As Integer = 1 To rowCount
+            If row Mod 1000 = 0 Then ChartHelpers.PollForCancel()
+            If FilterEvaluator.CanShowRow(row, True) AndAlso InCell(row, cell, breakParms, breakFactors, breakTable) Then
+                column.Row = row
+                Dim value As Object = ProcDataHelpers.GetSheetValue(column)
+                If Not column.IsMissing Then values.Add(CDbl(value))
+            End If
+        Next
+        Dim sample(values.Count) As Double
+        values.CopyTo(sample, 1)
+        Return sample
+    End Function
+
     ''' <summary>Whether the row's break values are those of the cell; without break variables every row is in.</summary>
-    Private Function InCell(ByVal row As Integer, ByVal cell As Integer) As Boolean
-        For i As Integer = 1 To BreakParms.NumVars
-            Dim breakValue As Values.ValueType = BreakFactors(i).Var
+    Private Shared Function InCell(ByVal row As Integer, ByVal cell As Integer, ByRef breakParms As Reporting2.BreakParmType, ByRef breakFactors() As Factors.FactorType, ByRef breakTable(,) As Object) As Boolean
+        For i As Integer = 1 To breakParms.NumVars
+            Dim breakValue As Values.ValueType = breakFactors(i).Var
             breakValue.Row = row
             Dim value As Object = ProcDataHelpers.GetSheetValue(breakValue)
             If breakValue.IsMissing Then Return False
-            If CStr(value) <> CStr(BreakTable(i, cell)) Then Return False
+            If CStr(value) <> CStr(breakTable(i, cell)) Then Return False
         Next
         Return True
     End Function
@@ -178,18 +189,18 @@ XERROR:
     ''' TwoSampleReport's normality table: test, value and probability a row. The panel of this
     ''' procedure gives no level to judge the tests at, so the decision column is left out.
     ''' </summary>
-    Private Sub WriteNormality(ByVal name As String, ByRef normTest As NormalityTests.NormTestType, ByVal sw As Double, ByVal swProb As Double)
-        AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1398791) & name, 0, ReportObject)
-        AutoReportModule.Invoke(StringTable.ReadString(623702), 0, StringTable.ReadString(830729), 0, StringTable.ReadString(870809), 0, ReportObject)
-        WriteRow(918330, sw, swProb)
-        WriteRow(423334, normTest.SkewnessB1Z, normTest.Sb1Prob)
-        WriteRow(423351, normTest.KurtosisB2Z, normTest.B2prob)
-        WriteRow(1002449, normTest.OmniK, normTest.OmniProb)
-        AutoReportModule.ApplyKeepTogetherLayout(ReportObject, MatrixPrintHelpers.Defaults.Center, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
+    Friend Shared Sub WriteNormality(ByVal name As String, ByRef normTest As NormalityTests.NormTestType, ByVal sw As Double, ByVal swProb As Double, ByVal statFormat As String, ByVal probFormat As String, ByRef report As Reporting2.HeType)
+        AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1398791) & name, 0, report)
+        AutoReportModule.Invoke(StringTable.ReadString(623702), 0, StringTable.ReadString(830729), 0, StringTable.ReadString(870809), 0, report)
+        WriteRow(918330, sw, swProb, statFormat, probFormat, report)
+        WriteRow(423334, normTest.SkewnessB1Z, normTest.Sb1Prob, statFormat, probFormat, report)
+        WriteRow(423351, normTest.KurtosisB2Z, normTest.B2prob, statFormat, probFormat, report)
+        WriteRow(1002449, normTest.OmniK, normTest.OmniProb, statFormat, probFormat, report)
+        AutoReportModule.ApplyKeepTogetherLayout(report, MatrixPrintHelpers.Defaults.Center, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
     End Sub
 
-    Private Sub WriteRow(ByVal labelId As Integer, ByVal statistic As Double, ByVal probability As Double)
-        AutoReportModule.AppendValues(StringTable.ReadString(labelId), 0, ListSamples.FormatNumberValue(statistic, StatFormat), 2, ListSamples.FormatNumberValue(probability, ProbFormat), 2, ReportObject, "", 0)
+    Private Shared Sub WriteRow(ByVal labelId As Integer, ByVal statistic As Double, ByVal probability As Double, ByVal statFormat As String, ByVal probFormat As String, ByRef report As Reporting2.HeType)
+        AutoReportModule.AppendValues(StringTable.ReadString(labelId), 0, ListSamples.FormatNumberValue(statistic, statFormat), 2, ListSamples.FormatNumberValue(probability, probFormat), 2, report, "", 0)
     End Sub
 
 End Class
