@@ -106,16 +106,24 @@ XERROR:
             ComputeNormality(n, sample, normTest, sw, swProb, ReportPanel)
             WriteNormality(name, normTest, sw, swProb, StatFormat, ProbFormat, ReportObject)
         End If
-        If ShowHistogram <> 0 Then
+        DrawPlots(PanelObjects, ShowHistogram, ShowProbPlot, n, sample, name, column.VarNo, VariableLabelCode, ReportPanel, plots)
+    End Sub
+
+    ''' <summary>
+    ''' Draws the histogram (panel slots 28, 29) into file list 1 and the probability plot (slots
+    ''' 24, 25) into file list 2 of values(1..n), each when its box is checked.
+    ''' </summary>
+    Friend Shared Sub DrawPlots(ByRef panelObjects() As Reporting2.PanelObjType, ByVal showHistogram As Integer, ByVal showProbPlot As Integer, ByVal n As Integer, ByRef sample() As Double, ByVal name As String, ByVal varNo As Integer, ByVal labelCode As Integer, ByRef panel As ZENDEZO.PanelFrm, ByRef plots As RegressionModule.WmfNameType)
+        If showHistogram <> 0 Then
             plots.IdWmf = 1
             With plots.Wmf(1)
-                PlotRenderer2.ShowHistogram("", PanelObjects(28).V(0), CInt(PanelObjects(29).V(0)), PanelObjects(28).PlotSubType, .NumPlots, .WmfName, n, sample, StringTable.ReadString(943908) & name, name, ReportPanel, column.VarNo)
+                PlotRenderer2.ShowHistogram("", panelObjects(28).V(0), CInt(panelObjects(29).V(0)), panelObjects(28).PlotSubType, .NumPlots, .WmfName, n, sample, StringTable.ReadString(943908) & name, name, panel, varNo)
             End With
         End If
-        If ShowProbPlot <> 0 Then
+        If showProbPlot <> 0 Then
             plots.IdWmf = 2
             With plots.Wmf(2)
-                PlotRenderer2.ShowProbPlot(PanelObjects(24), PanelObjects(25), VariableLabelCode, .NumPlots, .WmfName, n, sample, name, ReportPanel, 1, 0.0#, column.VarNo)
+                PlotRenderer2.ShowProbPlot(panelObjects(24), panelObjects(25), labelCode, .NumPlots, .WmfName, n, sample, name, panel, 1, 0.0#, varNo)
             End With
         End If
     End Sub

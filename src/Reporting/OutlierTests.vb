@@ -203,14 +203,7 @@ XERROR:
         Dim values() As Double = SampleValues(sample)
         Dim n As Integer = values.Length - 1
         Dim mean, stdDev As Double
-        For i As Integer = 1 To n
-            mean += values(i)
-        Next
-        If n > 0 Then mean /= n
-        For i As Integer = 1 To n
-            stdDev += (values(i) - mean) ^ 2
-        Next
-        If n > 1 Then stdDev = Math.Sqrt(stdDev / (n - 1))
+        MeanAndDeviation(n, values, mean, stdDev)
         If ShowDescriptives <> 0 Then WriteDescriptives(SampleNames(sample), n, mean, stdDev)
         If ShowTest <> 0 And n > 3 And stdDev > 0 Then
             Outlier.SumCnt = n
@@ -248,6 +241,20 @@ XERROR:
                 PlotRenderer2.ShowProbPlot(PanelObjects(28), PanelObjects(29), VariableLabelCode, .NumPlots, .WmfName, n, values, SampleNames(sample), ReportPanel, 1, 0.0#, 0)
             End With
         End If
+    End Sub
+
+    ''' <summary>The mean of values(1..n) and their standard deviation (divided by n - 1; 0 for fewer than two values).</summary>
+    Friend Shared Sub MeanAndDeviation(ByVal n As Integer, ByRef values() As Double, ByRef mean As Double, ByRef stdDev As Double)
+        mean = 0
+        stdDev = 0
+        For i As Integer = 1 To n
+            mean += values(i)
+        Next
+        If n > 0 Then mean /= n
+        For i As Integer = 1 To n
+            stdDev += (values(i) - mean) ^ 2
+        Next
+        If n > 1 Then stdDev = Math.Sqrt(stdDev / (n - 1)) Else stdDev = 0
     End Sub
 
     Private Sub EndTable(ByVal justification As MatrixPrintHelpers.Defaults)

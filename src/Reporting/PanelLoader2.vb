@@ -96,18 +96,7 @@ Friend NotInheritable Class PanelLoader2
                 ' The panel gives no format of the probabilities: they take the format of the statistics.
                 NormalityTestsType.WriteNormality(name, normTest, sw, swProb, StatFormat, StatFormat, ReportObject)
             End If
-            If PanelObjects(histogramSlot).V(0) <> 0 Then
-                plots.IdWmf = 1
-                With plots.Wmf(1)
-                    PlotRenderer2.ShowHistogram("", PanelObjects(28).V(0), CInt(PanelObjects(29).V(0)), PanelObjects(28).PlotSubType, .NumPlots, .WmfName, n, sample, StringTable.ReadString(943908) & name, name, ReportPanel, SampleVars(i))
-                End With
-            End If
-            If PanelObjects(probPlotSlot).V(0) <> 0 Then
-                plots.IdWmf = 2
-                With plots.Wmf(2)
-                    PlotRenderer2.ShowProbPlot(PanelObjects(24), PanelObjects(25), VariableLabelCode, .NumPlots, .WmfName, n, sample, name, ReportPanel, 1, 0.0#, SampleVars(i))
-                End With
-            End If
+            NormalityTestsType.DrawPlots(PanelObjects, PanelObjects(histogramSlot).V(0), PanelObjects(probPlotSlot).V(0), n, sample, name, SampleVars(i), VariableLabelCode, ReportPanel, plots)
         Next
         ' Histograms and probability plots are listed as NormalityTestsType lists them.
         NormalityTestsType.ListPlotSection(plots.Wmf(1), StringTable.ReadString(750657), 3, 9, RulerCount, Messages, Rulers, Sections, ReportObject)
@@ -139,20 +128,10 @@ XERROR:
             Dim sorted() As Double = DirectCast(SampleValues(i).Clone, Double())
             Dim n As Integer = sorted.Length - 1
             ArraySorter.SortLeadingDoubles(n, sorted)
-            Dim mean As Double
-            For k As Integer = 1 To n
-                mean += sorted(k)
-            Next
-            mean /= n
+            Dim mean, deviation As Double
+            OutlierTests.MeanAndDeviation(n, sorted, mean, deviation)
             ' The standard deviation needs two values, as the data window computes it.
-            Dim stdDev As String = ""
-            If n > 1 Then
-                Dim sumSq As Double
-                For k As Integer = 1 To n
-                    sumSq += (sorted(k) - mean) ^ 2
-                Next
-                stdDev = ListSamples.FormatNumberValue(Math.Sqrt(sumSq / (n - 1)), StatFormat)
-            End If
+            Dim stdDev As String = If(n > 1, ListSamples.FormatNumberValue(deviation, StatFormat), "")
             Dim median As Double = StatisticsCalc.InterpolatedPercentile(1, 0.5, n, sorted)
             Dim iqr As Double = StatisticsCalc.InterpolatedPercentile(1, 0.75, n, sorted) - StatisticsCalc.InterpolatedPercentile(1, 0.25, n, sorted)
             AutoReportModule.AppendValues(SampleNames(i), 0, n, 0, ListSamples.FormatNumberValue(mean, MeanFormat), 0, ListSamples.FormatNumberValue(median, DataFormat), 0, stdDev, 0, ListSamples.FormatNumberValue(iqr, DataFormat), 0, ListSamples.FormatNumberValue(sorted(1), DataFormat), 0, ListSamples.FormatNumberValue(sorted(n), DataFormat), 0, ReportObject, "", 0)
