@@ -7,82 +7,14 @@ Namespace Reporting
 ''' StemLeafClass reads them), 15 the width of the number formats and 42 and 43 the formats of the
 ''' statistics and the probabilities (built as ReferenceIntervals builds them), 45 the normality
 ''' tests, 48 the histogram (28, 29) and 49 the probability plot (24, 25). Each variable is tested
-''' in each break cell with the tests and the table of TwoSampleReport's normality section.
+''' in each break cell with the tests and the table of TwoSampleReport's normality section; the run
+''' is that of the descriptive statistics (PanelLoader2.RunDescriptives) without their table.
 ''' </summary>
 Friend NotInheritable Class NormalityTestsType
 
-    Private PanelObjects() As Reporting2.PanelObjType
-    Private ReportPanel As ZENDEZO.PanelFrm
-    Private ReportObject As Reporting2.HeType
-    Private Messages() As String
-    Private Rulers(3) As Reporting2.RulerType
-    Private RulerCount As Integer
-    Private Sections() As Reporting2.SectionListType
-    Private StatFormat As String
-    Private ProbFormat As String
-    Private VariableLabelCode As Integer
-    Private FlagValue As Integer
-    Private Factors() As Factors.FactorType
-    Private NumFactors As Integer
-    Private BreakParms As Reporting2.BreakParmType
-    Private BreakFactors(5) As Factors.FactorType
-    Private BreakTable(,) As Object
-    Private ShowNormality As Integer
-    Private ShowHistogram As Integer
-    Private ShowProbPlot As Integer
-
     Friend Sub RunNormalityTests(ByRef PNum As Integer, ByRef PList() As Reporting2.PanelObjType, ByRef PanelF1 As ZENDEZO.PanelFrm)
-        Dim plots As RegressionModule.WmfNameType
-        PanelObjects = PList
-        ReportPanel = PanelF1
-        AutoReportModule.InitRuler(ReportObject.TitleRuler)
-        ReDim Sections(1)
-        On Error GoTo XERROR
-        Cursor.Current = Cursors.WaitCursor
-        GlobalSettings.UpdateErrorCode = 0
-        StringTables2.LoadStringTable(PNum, Messages)
-        Dim width As Integer = If(CInt(PanelObjects(15).V(0)) = 1, 0, 2)
-        StatFormat = ListSamples.BuildZeroPattern(CInt(PanelObjects(42).V(0)), width)
-        ProbFormat = ListSamples.BuildZeroPattern(CInt(PanelObjects(43).V(0)), width)
-        ListSamples.LoadDefaultSizes(VariableLabelCode, FlagValue)
-        ProcDataHelpers.InitializeFactors(PanelObjects(1).V(0), PanelObjects(3).V(0), PanelObjects(2).V(0), NumFactors, Factors)
-        If NumFactors <= 0 Then GoTo BAIL
-        If ProcDataHelpers.GetNonEmptyRowCount() <= 0 Then GoTo BAIL
-        ShowNormality = PanelObjects(45).V(0)
-        ShowHistogram = PanelObjects(48).V(0)
-        ShowProbPlot = PanelObjects(49).V(0)
-        StyleMapper.AppendLine(ReportPanel.RichTextBox_Notes, GlobalSettings.UpdateMessages(65))
-        AutoReportModule.ResetDocumentState(ReportObject)
-        AutoReportModule.ResetPageTitle(ReportObject.Ptt)
-        BreakParms.MaxBreaks = 5
-        For j As Integer = 1 To BreakParms.MaxBreaks
-            BreakFactors(j).Varin = SpecParser.ParseSingleIndex(0, PanelObjects(j + 3).V(0))
-        Next
-        CellClassifier.MLBreaks(BreakParms, BreakFactors, BreakTable, False, False, 0, True)
-        plots.AllocateWmfNames(2)
-        For f As Integer = 1 To NumFactors
-            For cell As Integer = 1 To Math.Max(1, If(BreakParms.NumVars = 0, 1, BreakParms.NumBreaks))
-                ChartHelpers.PollForCancel()
-                TestCell(f, cell, plots)
-            Next
-        Next
-        ' Histograms and probability plots are listed as TwoSampleReport lists them.
-        ListPlots(plots, 1, 750657)
-        ListPlots(plots, 2, 598701)
-        AutoReportModule.ReadSectionList(0, RulerCount, Sections, Messages)
-        ReportPanel.BuildProcSettingsReport(1, ReportObject)
-BAIL:
-        AutoReportModule.RestoreOutputView(True)
-        Cursor.Current = Cursors.Default
-        Exit Sub
-XERROR:
-        Cursor.Current = Cursors.Default
-        SeriesModule.ShowErrorMessage()
-        Resume BAIL
-    End Sub
-
-    Private Sub ListPlots(ByRef plots As RegressionModule.WmfNameType, ByVal index As Integer, ByVal titleId As Integer)
-        ListPlotSection(plots.Wmf(index), StringTable.ReadString(titleId), 3, 9, RulerCount, Messages, Rulers, Sections, ReportObject)
+        Dim run As New PanelLoader2
+        run.RunDescriptives(PNum, PList, PanelF1, 1, 3, 2, New Integer() {4, 5, 6, 7, 8}, 15, 0, 0, 42, 43, 0, 45, 48, 49)
     End Sub
 
     ''' <summary>Lists the plots drawn into one file list as a section of the report, as TwoSampleReport lists them.</summary>
@@ -91,22 +23,6 @@ XERROR:
             report.FirstSectionTitle = 1
             AutoReportModule.SyncState(files.NumPlots, title, 2, second, third, files.WmfName, rulerCount, messages, rulers, sections, report)
         End If
-    End Sub
-
-    ''' <summary>Tests and draws the values of one variable in one break cell.</summary>
-    Private Sub TestCell(ByVal f As Integer, ByVal cell As Integer, ByRef plots As RegressionModule.WmfNameType)
-        Dim column As Values.ValueType = Factors(f).Var
-        Dim name As String = CellName(Factors(f), VariableLabelCode, BreakParms, BreakFactors, BreakTable, cell)
-        Dim sample() As Double = CellValues(column, cell, BreakParms, BreakFactors, BreakTable)
-        Dim n As Integer = sample.Length - 1
-        If n < 1 Then Exit Sub
-        If ShowNormality <> 0 Then
-            Dim normTest As NormalityTests.NormTestType
-            Dim sw, swProb As Double
-            ComputeNormality(n, sample, normTest, sw, swProb, ReportPanel)
-            WriteNormality(name, normTest, sw, swProb, StatFormat, ProbFormat, ReportObject)
-        End If
-        DrawPlots(PanelObjects, ShowHistogram, ShowProbPlot, n, sample, name, column.VarNo, VariableLabelCode, ReportPanel, plots)
     End Sub
 
     ''' <summary>

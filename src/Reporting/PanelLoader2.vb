@@ -24,6 +24,7 @@ Friend NotInheritable Class PanelLoader2
     Private MeanFormat As String
     Private DataFormat As String
     Private StatFormat As String
+    Private ProbFormat As String
     Private VariableLabelCode As Integer
     Private FlagValue As Integer
     Private Factors() As Factors.FactorType
@@ -36,7 +37,7 @@ Friend NotInheritable Class PanelLoader2
     Private SampleVars As New List(Of Integer)
 
     Friend Sub LoadPanelData(ByRef PNum As Integer, ByRef PList() As Reporting2.PanelObjType, ByRef PanelF1 As ZENDEZO.PanelFrm)
-        RunDescriptives(PNum, PList, PanelF1, 1, 3, 2, New Integer() {4, 5, 6, 7, 8}, 15, 74, 76, 75, 16, 45, 48, 49)
+        RunDescriptives(PNum, PList, PanelF1, 1, 3, 2, New Integer() {4, 5, 6, 7, 8}, 15, 74, 76, 75, 0, 16, 45, 48, 49)
     End Sub
 
     ''' <summary>
@@ -44,7 +45,7 @@ Friend NotInheritable Class PanelLoader2
     ''' the sections the panel asks for: the descriptive statistics table, the normality tests of
     ''' NormalityTestsType, and its histograms and probability plots.
     ''' </summary>
-    Friend Sub RunDescriptives(ByVal PNum As Integer, ByRef PList() As Reporting2.PanelObjType, ByRef PanelF1 As ZENDEZO.PanelFrm, ByVal varSlot As Integer, ByVal valueSlot As Integer, ByVal transformSlot As Integer, ByVal breakSlots() As Integer, ByVal widthSlot As Integer, ByVal meanFormatSlot As Integer, ByVal dataFormatSlot As Integer, ByVal statFormatSlot As Integer, ByVal descriptivesSlot As Integer, ByVal normalitySlot As Integer, ByVal histogramSlot As Integer, ByVal probPlotSlot As Integer)
+    Friend Sub RunDescriptives(ByVal PNum As Integer, ByRef PList() As Reporting2.PanelObjType, ByRef PanelF1 As ZENDEZO.PanelFrm, ByVal varSlot As Integer, ByVal valueSlot As Integer, ByVal transformSlot As Integer, ByVal breakSlots() As Integer, ByVal widthSlot As Integer, ByVal meanFormatSlot As Integer, ByVal dataFormatSlot As Integer, ByVal statFormatSlot As Integer, ByVal probFormatSlot As Integer, ByVal descriptivesSlot As Integer, ByVal normalitySlot As Integer, ByVal histogramSlot As Integer, ByVal probPlotSlot As Integer)
         Dim plots As RegressionModule.WmfNameType
         PanelObjects = PList
         ReportPanel = PanelF1
@@ -55,9 +56,13 @@ Friend NotInheritable Class PanelLoader2
         GlobalSettings.UpdateErrorCode = 0
         StringTables2.LoadStringTable(PNum, Messages)
         Dim width As Integer = If(CInt(PanelObjects(widthSlot).V(0)) = 1, 0, 2)
-        MeanFormat = ListSamples.BuildZeroPattern(CInt(PanelObjects(meanFormatSlot).V(0)), width)
-        DataFormat = ListSamples.BuildZeroPattern(CInt(PanelObjects(dataFormatSlot).V(0)), width)
         StatFormat = ListSamples.BuildZeroPattern(CInt(PanelObjects(statFormatSlot).V(0)), width)
+        ' A panel without a format of the probabilities gives them the format of the statistics.
+        ProbFormat = If(probFormatSlot > 0, ListSamples.BuildZeroPattern(CInt(PanelObjects(probFormatSlot).V(0)), width), StatFormat)
+        If descriptivesSlot > 0 Then
+            MeanFormat = ListSamples.BuildZeroPattern(CInt(PanelObjects(meanFormatSlot).V(0)), width)
+            DataFormat = ListSamples.BuildZeroPattern(CInt(PanelObjects(dataFormatSlot).V(0)), width)
+        End If
         ListSamples.LoadDefaultSizes(VariableLabelCode, FlagValue)
         ProcDataHelpers.InitializeFactors(PanelObjects(varSlot).V(0), PanelObjects(valueSlot).V(0), PanelObjects(transformSlot).V(0), NumFactors, Factors)
         If NumFactors <= 0 Then GoTo BAIL
@@ -82,7 +87,7 @@ Friend NotInheritable Class PanelLoader2
                 End If
             Next
         Next
-        If PanelObjects(descriptivesSlot).V(0) <> 0 Then WriteDescriptives()
+        If descriptivesSlot > 0 AndAlso PanelObjects(descriptivesSlot).V(0) <> 0 Then WriteDescriptives()
         plots.AllocateWmfNames(2)
         For i As Integer = 0 To SampleNames.Count - 1
             ChartHelpers.PollForCancel()
@@ -90,15 +95,16 @@ Friend NotInheritable Class PanelLoader2
             Dim sample() As Double = SampleValues(i)
             Dim n As Integer = sample.Length - 1
             If PanelObjects(normalitySlot).V(0) <> 0 Then
-                Dim normTest As NormalityTests.NormTestType
-                Dim sw, swProb As Double
+                ' Declared inside the loop, each sample starts from fresh results.
+                Dim normTest As NormalityTests.NormTestType = Nothing
+                Dim sw As Double = 0
+                Dim swProb As Double = 0
                 NormalityTestsType.ComputeNormality(n, sample, normTest, sw, swProb, ReportPanel)
-                ' The panel gives no format of the probabilities: they take the format of the statistics.
-                NormalityTestsType.WriteNormality(name, normTest, sw, swProb, StatFormat, StatFormat, ReportObject)
+                NormalityTestsType.WriteNormality(name, normTest, sw, swProb, StatFormat, ProbFormat, ReportObject)
             End If
             NormalityTestsType.DrawPlots(PanelObjects, PanelObjects(histogramSlot).V(0), PanelObjects(probPlotSlot).V(0), n, sample, name, SampleVars(i), VariableLabelCode, ReportPanel, plots)
         Next
-        ' Histograms and probability plots are listed as NormalityTestsType lists them.
+        ' Histograms and probability plots are listed as TwoSampleReport lists them.
         NormalityTestsType.ListPlotSection(plots.Wmf(1), StringTable.ReadString(750657), 3, 9, RulerCount, Messages, Rulers, Sections, ReportObject)
         NormalityTestsType.ListPlotSection(plots.Wmf(2), StringTable.ReadString(598701), 3, 9, RulerCount, Messages, Rulers, Sections, ReportObject)
         AutoReportModule.ReadSectionList(0, RulerCount, Sections, Messages)

@@ -15,7 +15,7 @@ Friend NotInheritable Class ReportBuilder8
 
     Friend Sub BuildReport(ByRef PNum As Integer, ByRef PList() As Reporting2.PanelObjType, ByRef PanelF1 As ZENDEZO.PanelFrm)
         Dim descriptives As New PanelLoader2
-        descriptives.RunDescriptives(PNum, PList, PanelF1, 1, 5, 4, New Integer() {2}, 9, 12, 14, 13, 15, 17, 18, 19)
+        descriptives.RunDescriptives(PNum, PList, PanelF1, 1, 5, 4, New Integer() {2}, 9, 12, 14, 13, 0, 15, 17, 18, 19)
     End Sub
 
 End Class
