@@ -4,43 +4,49 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class PrincipalComponentReport
 
     ''' <summary>
-    ''' The first section of the report (panel option 30): the settings of the run, written as
-    ''' label and value lines under the title in slot 1 of the report table (the slot that differs
-    ''' between procedures 48 and 53). WriteLabels gives the robust-estimation and missing-value
-    ''' lines.
+    ''' The iteration section (panel option 30, the check box that the cluster and nonlinear
+    ''' procedures give their iteration report), written first: the robust-estimation and
+    ''' missing-value lines of WriteLabels and, in the factor mode, the number of communality
+    ''' iterations RunIterations took. Its title and the iteration label are slot 74 of the report
+    ''' table, the id StatsReport lists that section under and the curve fits label their
+    ''' iteration count with.
     ''' </summary>
     Private Sub BuildFirstReport()
 
-        Call AutoReportModule.WriteSectionList(1, 1, SectionCount, SectionList)
-        StyleMapper.AppendLine(ReportPanel.RichTextBox_Notes, TitleLabels(1))
+        Call AutoReportModule.WriteSectionList(74, 74, SectionCount, SectionList)
+        StyleMapper.AppendLine(ReportPanel.RichTextBox_Notes, TitleLabels(74))
 
-        AutoReportModule.SetReportTitleOnly(TitleLabels(1), 0, HeaderInfo)
+        AutoReportModule.SetReportTitleOnly(TitleLabels(74), 0, HeaderInfo)
         Call WriteLabels()
+        If Options.Stages = 1 Then
+            AutoReportModule.AppendFormattedNumber(TitleLabels(74), 0, RecordIndex, 0, HeaderInfo, 3)
+        End If
 
         AutoReportModule.ApplyKeepTogetherLayout(HeaderInfo, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
 
     End Sub
 
     ''' <summary>
-    ''' Descriptive statistics of the variables (panel option 16): one row per variable with the
-    ''' mean and standard deviation that the estimation left in MeanVector and StdErrors. Title and
-    ''' headings are slots 2 to 5 of the report table, the ids that FactorAnalysis prints over the
-    ''' same rows (its slots 27, 34, 28 and 32).
+    ''' Descriptive statistics of the variables (panel option 16, the check box FactorAnalysis
+    ''' gives its descriptive statistics): one row per variable with the number of rows used and
+    ''' the mean and standard deviation that the estimation left in MeanVector and StdErrors. The
+    ''' title is slot 2 of the report table (FactorAnalysis's title of that section); the headings
+    ''' are slots 7, 3, 4 and 5, the ids the multiple-regression report prints over the same
+    ''' columns.
     ''' </summary>
     Private Sub BuildSecondReport()
 
-        Call AutoReportModule.WriteSectionList(2, 2, SectionCount, SectionList)
         StyleMapper.AppendLine(ReportPanel.RichTextBox_Notes, TitleLabels(2))
         ChartHelpers.PollForCancel()
 
         AutoReportModule.SetReportTitleOnly(TitleLabels(2), 0, HeaderInfo)
-        AutoReportModule.SetTabs(Rulers(2), 3, 0.5, 3, 4.5, 0, 0, 0, 0, 0, 1, 1, 0, 0, 0, 0)
+        AutoReportModule.SetTabs(Rulers(2), 4, 0.5, 2.5, 3.75, 5, 0, 0, 0, 0, 1, 1, 1, 0, 0, 0)
         AutoReportModule.ApplyRulerJustifications(Rulers(2), HeaderInfo)
-        AutoReportModule.Invoke("", 0, "", 0, TitleLabels(4), 0, HeaderInfo)
-        AutoReportModule.Invoke("", 0, TitleLabels(3), 0, TitleLabels(5), 0, HeaderInfo)
+        AutoReportModule.Invoke("", 0, "", 0, "", 0, TitleLabels(4), 0, HeaderInfo)
+        AutoReportModule.Invoke("", 0, TitleLabels(7), 0, TitleLabels(3), 0, TitleLabels(5), 0, HeaderInfo)
 
         For VariableIndex = 1 To Options.Index
-            AutoReportModule.AppendValues(Labels(VariableIndex), 0, MeanVector(VariableIndex), DecimalPlaces, StdErrors(VariableIndex), DecimalPlaces, HeaderInfo, "", 0)
+            AutoReportModule.AppendValues(Labels(VariableIndex), 0, Options.Kind, 0, MeanVector(VariableIndex), DecimalPlaces, StdErrors(VariableIndex), DecimalPlaces, HeaderInfo, "", 0)
         Next
 
         AutoReportModule.ApplyKeepTogetherLayout(HeaderInfo, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
@@ -49,11 +55,11 @@ Partial Public NotInheritable Class PrincipalComponentReport
 
     ''' <summary>
     ''' The eigenvalues (panel option 19): one row per component with its eigenvalue and its
-    ''' individual and cumulative percent of the total. With LevelCount 1 (a rotation was asked
-    ''' for) a second block follows with the variance of each kept component after rotation
-    ''' (ExpectedValues). The percent headings are slots 18 to 20 of the report table, the ids
-    ''' that FactorAnalysis prints over the same columns (its slots 36, 46 and 37); the formats
-    ''' are the ones it uses for them.
+    ''' individual and cumulative percent of their total, printed as the multiple-regression
+    ''' report prints its eigenvalues; the corner and column headings are slots 16 to 20 of the
+    ''' report table, the ids that report puts over the same columns. With LevelCount 1 (a
+    ''' rotation was asked for) a second table follows with the variance of each kept component
+    ''' after rotation (ExpectedValues), as percents of the same total.
     ''' </summary>
     Private Sub BuildSummaryReport()
 
@@ -65,42 +71,56 @@ Partial Public NotInheritable Class PrincipalComponentReport
             Total = Total + Weights(Counter)
         Next
 
-        AutoReportModule.SetTabs(Rulers(3), 4, 0.5, 2, 3.25, 4.5, 0, 0, 0, 0, 1, 1, 1, 0, 0, 0)
-        AutoReportModule.ApplyRulerJustifications(Rulers(3), HeaderInfo)
-        AutoReportModule.Invoke("", 0, "", 0, TitleLabels(18), 0, TitleLabels(19), 0, HeaderInfo)
-        AutoReportModule.Invoke("", 0, "", 0, TitleLabels(20), 0, TitleLabels(20), 0, HeaderInfo)
-
-        RunningTotal = 0.0
-        For Counter = 1 To Options.Index
-            RunningTotal = RunningTotal + Weights(Counter)
-            Call WriteEigenvalueRow(Weights(Counter), RunningTotal)
-        Next
-
+        Call PrintVarianceTable(Weights, Options.Index)
         If LevelCount = 1 Then
-            AutoReportModule.AppendRow(HeaderInfo)
-            RunningTotal = 0.0
-            For Counter = 1 To Options.ColumnCount
-                RunningTotal = RunningTotal + ExpectedValues(Counter)
-                Call WriteEigenvalueRow(ExpectedValues(Counter), RunningTotal)
-            Next
+            Call PrintVarianceTable(ExpectedValues, Options.ColumnCount)
         End If
-
-        AutoReportModule.ApplyKeepTogetherLayout(HeaderInfo, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
 
     End Sub
 
     ''' <summary>
-    ''' One row of the eigenvalue table for component Counter: its variance, and that variance and
-    ''' the running sum as percents of Total (a zero total leaves the percents out).
+    ''' One table of component variances: values(1) to values(count), each with its percent of
+    ''' Total and the running percent (both stay 0 when Total is not positive).
     ''' </summary>
-    Private Sub WriteEigenvalueRow(ByVal value As Double, ByVal cumulative As Double)
-        Dim individual As Object = ""
-        Dim running As Object = ""
-        If Total <> 0.0 Then
-            individual = ListSamples.FormatNumberValue(100 * value / Total, StringTable.ReadString(946159))
-            running = ListSamples.FormatNumberValue(100 * cumulative / Total, StringTable.ReadString(946159))
-        End If
-        AutoReportModule.AppendValues(Counter, 0, ListSamples.FormatNumberValue(value, StringTable.ReadString(917582)), DecimalPlaces, individual, DecimalPlaces, running, DecimalPlaces, HeaderInfo, "", 0)
+    Private Sub PrintVarianceTable(ByRef values() As Double, ByVal count As Integer)
+        Dim grid(count, 3) As Double
+        Dim indexLabels(count) As String
+        Dim headings1(3), headings2(3) As String
+
+        RunningTotal = 0.0
+        For Counter = 1 To count
+            indexLabels(Counter) = Format(Counter, "")
+            grid(Counter, 1) = values(Counter)
+            If Total > 0.0 Then
+                grid(Counter, 2) = 100 * values(Counter) / Total
+                RunningTotal = RunningTotal + grid(Counter, 2)
+                grid(Counter, 3) = RunningTotal
+            End If
+        Next
+
+        headings1(2) = TitleLabels(18)
+        headings1(3) = TitleLabels(19)
+        headings2(1) = TitleLabels(17)
+        headings2(2) = TitleLabels(20)
+        headings2(3) = TitleLabels(20)
+
+        GlobalSettings.CurrentSheetFormat.ExtraRows = 4 + count
+        MatrixPrintHelpers.ResetPrintOptions(MatPrintSettings)
+        MatPrintSettings.Page = HeaderInfo.Ptt
+        MatPrintSettings.Dbl = DecimalPlaces
+        MatPrintSettings.NumHeaders = 2
+        MatPrintSettings.BoldHeaders = True
+        MatPrintSettings.UnderlineHeaders = True
+        MatPrintSettings.MatFormat = 1
+        MatPrintSettings.NumRows = count
+        MatPrintSettings.NumColumns = 3
+        MatPrintSettings.MaxRows = GlobalSettings.CurrentSheetFormat.MaxRowCount
+        MatPrintSettings.MaxColumns = 5
+        MatPrintSettings.LabelRuler = Rulers(8)
+        MatPrintSettings.DataRuler = Rulers(8)
+        MatPrintSettings.CornerText2 = TitleLabels(16)
+
+        AutoReportModule.FillMatrixTable(0, MatPrintSettings, grid, indexLabels, headings1, headings2, HeaderInfo, MatrixPrintHelpers.Defaults.Center)
     End Sub
 
     ''' <summary>
