@@ -7,9 +7,6 @@ Namespace Reporting
         ''' </summary>
         Friend Sub PopulatePanel(ByRef procedureId As Integer, ByRef panelObjects() As Reporting2.PanelObjType, ByRef panel As ZENDEZO.PanelFrm)
             Dim wmfNames As RegressionModule.WmfNameType
-            Dim confidencePercent As Double
-            Dim slot As Integer
-            Dim pointCount As Integer
 
             _panelObjects = panelObjects
             _panelForm = panel
@@ -26,98 +23,10 @@ Namespace Reporting
             ReDim _rowHeaders(93)
             _rowHeaders(1) = StringTable.ReadString(898690)
             _rowHeaders(2) = StringTable.ReadString(822308)
-            _options.Storeys = 1
             ' Slot 88 is this panel's one difference from 542's: the interval kind that
             ' ApplyConfidenceLimits, WriteReport and WriteDesignReport read as Multiplier.
             _options.Multiplier = CInt(_panelObjects(88).V(0))
-            _options.Dimension = CInt(_panelObjects(61).V(0))
-            _options.Version = CInt(_panelObjects(62).V(0))
-            _options.Group = CInt(_panelObjects(82).V(0))
-            _options.Ratio = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(42).V(0)))
-            ReDim _options.Factors(8)
-            _options.Interval = 6
-            ' The six required columns come from panel objects 1 to 4, then 18 and 19 (page count
-            ' plus 13).
-            For slot = 1 To _options.Interval
-                If slot <= 4 Then
-                    ProcDataHelpers.InitializeFactors(_panelObjects(slot).V(0), 0, 0, pointCount, _factors)
-                Else
-                    ProcDataHelpers.InitializeFactors(_panelObjects(slot + 13).V(0), 0, 0, pointCount, _factors)
-                End If
-                ' If any required column is empty, processing stops, and the message placed in
-                ' Material is shown at lab2.
-                If pointCount = 0 Then
-                    _options.Material = StringTable.ReadString(1216718)
-                    GoTo lab2
-                End If
-                ' Each slot gets a clone because _factors is refilled by the next
-                ' InitializeFactors call.
-                _options.Factors(slot) = CType(_factors(1).Clone(), Factors.FactorType)
-            Next
-            ' Panel object 5 is optional; if given it takes slot 7 and Interval grows to 7.
-            ProcDataHelpers.InitializeFactors(_panelObjects(5).V(0), 0, 0, pointCount, _factors)
-            If pointCount > 0 Then
-                _options.Sections = _options.Interval + 1
-                _options.Factors(_options.Sections) = CType(_factors(1).Clone(), Factors.FactorType)
-                _options.Factors(_options.Sections).Var.InternalType = ZENDEZO.Enums._InternalType.TextOrNumeric
-                _options.Interval = _options.Interval + 1
-            End If
-            ' Panel object 6 is optional and takes the next free slot, 7 or 8. Factors was sized
-            ' to 8, so both optional columns fit.
-            ProcDataHelpers.InitializeFactors(_panelObjects(6).V(0), 0, 0, pointCount, _factors)
-            If pointCount > 0 Then
-                _isPrinting = True
-                _options.Periods = _options.Interval + 1
-                _options.Interval = _options.Periods
-                _options.Factors(_options.Periods) = CType(_factors(1).Clone(), Factors.FactorType)
-                _options.Factors(_options.Periods).Var.InternalType = ZENDEZO.Enums._InternalType.TextOrNumeric
-            End If
-            confidencePercent = SpecialFunctions.ToDouble2(_panelObjects(12).V(0))
-            ' The level must lie strictly between 0 and 100; 0 or 100 would give a Span of 1 or 0.
-            If confidencePercent <= 0.0R Or confidencePercent >= 100.0R Then
-                _options.Material = StringTable.ReadString(1222312)
-                GoTo lab2
-            End If
-            ' For example, 95 gives a Span of 0.05, and the quantile is taken at 0.025 for a
-            ' two-sided interval.
-            _options.Span = 1.0R - confidencePercent / 100.0R
-            ' Abs keeps the multiplier positive whichever tail sign the quantile returns.
-            _options.Fraction = Math.Abs(DistributionFunctions.NormalQuantile(_options.Span / 2.0R))
-            ' 100 * (1 - Span) returns the level as entered, for example 95.
-            _options.ProjectName = StringTable.ReadString(50523) & Format(100.0R * (1.0R - _options.Span), StringTable.ReadString(921559)) & StringTable.ReadString(29421)
-            ListSamples.LoadDefaultSizes(_options.Exponent, 0)
-            _options.Sweeps = CInt(_panelObjects(20).V(0))
-            _options.Bounds(1) = CInt(_panelObjects(9).V(0))
-            _options.Pivot = CInt(_panelObjects(28).V(0))
-            _options.Cycles = CInt(_panelObjects(16).V(0))
-            _options.Spacing = CInt(_panelObjects(17).V(0))
-            _options.Weighting = CInt(_panelObjects(15).V(0))
-            _options.Smoothing = CInt(_panelObjects(31).V(0))
-            _options.Ordering = CInt(_panelObjects(32).V(0))
-            _options.Anchor = CInt(_panelObjects(33).V(0))
-            _options.Grouping = CInt(_panelObjects(34).V(0))
-            _options.Symmetry = CInt(_panelObjects(35).V(0))
-            _options.Selection = CInt(_panelObjects(44).V(0))
-            _options.[Option] = CInt(_panelObjects(83).V(0))
-            _options.Release = CInt(_panelObjects(103).V(0))
-            _options.Phase = CInt(_panelObjects(106).V(0))
-            _options.Level = 1
-            _options.Indices(1) = 1
-            _options.Keywords(1) = StringTable.ReadString(9252)
-            _options.Rows = 1
-            _options.CodeEdition = ListSamples.BuildPatternForLevel(_panelObjects(90).V(0), _options.Rows)
-            _options.Region = ListSamples.BuildPatternForLevel(_panelObjects(92).V(0), _options.Rows)
-            _options.Unit = ListSamples.BuildPatternForLevel(_panelObjects(93).V(0), _options.Rows)
-            _options.Combination = ListSamples.BuildPatternForLevel(_panelObjects(91).V(0), _options.Rows)
-            _options.Remarks = ListSamples.BuildPatternForLevel(_panelObjects(95).V(0), _options.Rows)
-            _options.Summary = ListSamples.BuildPatternForLevel(_panelObjects(94).V(0), _options.Rows)
-            _options.Footer = ListSamples.BuildPatternForLevel(_panelObjects(96).V(0), _options.Rows)
-            _options.Suffix = ListSamples.BuildPatternForLevel(_panelObjects(97).V(0), _options.Rows)
-            _options.Comment = ListSamples.BuildPatternForLevel(_panelObjects(98).V(0), _options.Rows)
-            _options.Tag = ListSamples.BuildPatternForLevel(_panelObjects(100).V(0), _options.Rows)
-            _options.Source = ListSamples.BuildPatternForLevel(_panelObjects(99).V(0), _options.Rows)
-            _options.Code = ListSamples.BuildPatternForLevel(_panelObjects(101).V(0), _options.Rows)
-            _options.MaterialNames(1) = _options.Header
+            If Not MetaAnalysisPanel.ReadMeansPanel(_options, _panelObjects, _factors, _isPrinting) Then GoTo lab2
 
             StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, StringTable.ReadString(985034))
             AutoReportModule.ResetDocumentState(_writer)

@@ -6,7 +6,6 @@ Namespace Reporting
         ''' </summary>
         Friend Sub BuildPanelReport(ByRef procedureId As Integer, ByRef panelObjects() As Reporting2.PanelObjType, ByRef panel As ZENDEZO.PanelFrm)
             Dim wmfNames As RegressionModule.WmfNameType
-            Dim confidencePercent As Double
 
             _panelObjects = panelObjects
             _panel = panel
@@ -23,97 +22,9 @@ Namespace Reporting
             ReDim _forestNotes(93)
             _forestNotes(1) = StringTable.ReadString(898690)
             _forestNotes(2) = StringTable.ReadString(822308)
-            _analysis.Storeys = 1
             _analysis.BeamCount = CInt(_panelObjects(88).V(0))
             _analysis.Multiplier = 1
-            _analysis.Dimension = CInt(_panelObjects(61).V(0))
-            _analysis.Version = CInt(_panelObjects(62).V(0))
-            _analysis.Group = CInt(_panelObjects(82).V(0))
-            _analysis.Ratio = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(42).V(0)))
-            ReDim _analysis.Factors(8)
-            _analysis.Interval = 6
-            ' The six required columns come from panel objects 1 to 4, then 18 and 19 (page count
-            ' plus 13).
-            For _pageCount = 1 To _analysis.Interval
-                If _pageCount <= 4 Then
-                    ProcDataHelpers.InitializeFactors(_panelObjects(_pageCount).V(0), 0, 0, _pointCount, _factorTypes)
-                Else
-                    ProcDataHelpers.InitializeFactors(_panelObjects(_pageCount + 13).V(0), 0, 0, _pointCount, _factorTypes)
-                End If
-                ' If any required column is empty, processing stops, and the message placed in
-                ' Material is shown at lab2.
-                If _pointCount = 0 Then
-                    _analysis.Material = StringTable.ReadString(1216718)
-                    GoTo lab2
-                End If
-                ' Each slot gets a clone because _factorTypes is refilled by the next
-                ' InitializeFactors call.
-                _analysis.Factors(_pageCount) = CType(_factorTypes(1).Clone(), Factors.FactorType)
-            Next
-            ' Panel object 5 is optional; if given it takes slot 7 and Interval grows to 7.
-            ProcDataHelpers.InitializeFactors(_panelObjects(5).V(0), 0, 0, _pointCount, _factorTypes)
-            If _pointCount > 0 Then
-                _analysis.Sections = _analysis.Interval + 1
-                _analysis.Factors(_analysis.Sections) = CType(_factorTypes(1).Clone(), Factors.FactorType)
-                _analysis.Factors(_analysis.Sections).Var.InternalType = ZENDEZO.Enums._InternalType.TextOrNumeric
-                _analysis.Interval = _analysis.Interval + 1
-            End If
-            ' Panel object 6 is optional and takes the next free slot, 7 or 8. Factors was sized
-            ' to 8, so both optional columns fit.
-            ProcDataHelpers.InitializeFactors(_panelObjects(6).V(0), 0, 0, _pointCount, _factorTypes)
-            If _pointCount > 0 Then
-                _isDirty = True
-                _analysis.Periods = _analysis.Interval + 1
-                _analysis.Interval = _analysis.Periods
-                _analysis.Factors(_analysis.Periods) = CType(_factorTypes(1).Clone(), Factors.FactorType)
-                _analysis.Factors(_analysis.Periods).Var.InternalType = ZENDEZO.Enums._InternalType.TextOrNumeric
-            End If
-            confidencePercent = SpecialFunctions.ToDouble2(_panelObjects(12).V(0))
-            ' The level must lie strictly between 0 and 100; 0 or 100 would give a Span of 1 or 0.
-            If confidencePercent <= 0.0R Or confidencePercent >= 100.0R Then
-                _analysis.Material = StringTable.ReadString(1222312)
-                GoTo lab2
-            End If
-            ' For example, 95 gives a Span of 0.05, and the quantile is taken at 0.025 for a
-            ' two-sided interval.
-            _analysis.Span = 1.0R - confidencePercent / 100.0R
-            ' Abs keeps the multiplier positive whichever tail sign the quantile returns.
-            _analysis.Fraction = Math.Abs(DistributionFunctions.NormalQuantile(_analysis.Span / 2.0R))
-            ' 100 * (1 - Span) returns the level as entered, for example 95.
-            _analysis.ProjectName = StringTable.ReadString(50523) & Format(100.0R * (1.0R - _analysis.Span), StringTable.ReadString(921559)) & StringTable.ReadString(29421)
-            ListSamples.LoadDefaultSizes(_analysis.Exponent, 0)
-            _analysis.Sweeps = CInt(_panelObjects(20).V(0))
-            _analysis.Bounds(1) = CInt(_panelObjects(9).V(0))
-            _analysis.Pivot = CInt(_panelObjects(28).V(0))
-            _analysis.Cycles = CInt(_panelObjects(16).V(0))
-            _analysis.Spacing = CInt(_panelObjects(17).V(0))
-            _analysis.Weighting = CInt(_panelObjects(15).V(0))
-            _analysis.Smoothing = CInt(_panelObjects(31).V(0))
-            _analysis.Ordering = CInt(_panelObjects(32).V(0))
-            _analysis.Anchor = CInt(_panelObjects(33).V(0))
-            _analysis.Grouping = CInt(_panelObjects(34).V(0))
-            _analysis.Symmetry = CInt(_panelObjects(35).V(0))
-            _analysis.Selection = CInt(_panelObjects(44).V(0))
-            _analysis.[Option] = CInt(_panelObjects(83).V(0))
-            _analysis.Release = CInt(_panelObjects(103).V(0))
-            _analysis.Phase = CInt(_panelObjects(106).V(0))
-            _analysis.Level = 1
-            _analysis.Indices(1) = 1
-            _analysis.Keywords(1) = StringTable.ReadString(9252)
-            _analysis.Rows = 1
-            _analysis.CodeEdition = ListSamples.BuildPatternForLevel(_panelObjects(90).V(0), _analysis.Rows)
-            _analysis.Region = ListSamples.BuildPatternForLevel(_panelObjects(92).V(0), _analysis.Rows)
-            _analysis.Unit = ListSamples.BuildPatternForLevel(_panelObjects(93).V(0), _analysis.Rows)
-            _analysis.Combination = ListSamples.BuildPatternForLevel(_panelObjects(91).V(0), _analysis.Rows)
-            _analysis.Remarks = ListSamples.BuildPatternForLevel(_panelObjects(95).V(0), _analysis.Rows)
-            _analysis.Summary = ListSamples.BuildPatternForLevel(_panelObjects(94).V(0), _analysis.Rows)
-            _analysis.Footer = ListSamples.BuildPatternForLevel(_panelObjects(96).V(0), _analysis.Rows)
-            _analysis.Suffix = ListSamples.BuildPatternForLevel(_panelObjects(97).V(0), _analysis.Rows)
-            _analysis.Comment = ListSamples.BuildPatternForLevel(_panelObjects(98).V(0), _analysis.Rows)
-            _analysis.Tag = ListSamples.BuildPatternForLevel(_panelObjects(100).V(0), _analysis.Rows)
-            _analysis.Source = ListSamples.BuildPatternForLevel(_panelObjects(99).V(0), _analysis.Rows)
-            _analysis.Code = ListSamples.BuildPatternForLevel(_panelObjects(101).V(0), _analysis.Rows)
-            _analysis.MaterialNames(1) = _analysis.Header
+            If Not MetaAnalysisPanel.ReadMeansPanel(_analysis, _panelObjects, _factorTypes, _isDirty) Then GoTo lab2
 
             StyleMapper.AppendLine(_panel.RichTextBox_Notes, StringTable.ReadString(985034))
             AutoReportModule.ResetDocumentState(_writerState)
