@@ -98,31 +98,7 @@ Namespace Reporting
             End If
             ' A picture group is added only if it received plots; both writer flags are set again
             ' before each group.
-            If wmfNames.Wmf(1).NumPlots > 0 Then
-                _writer.FirstSectionTitle = 1
-                _writer.PictureSizeFlag = 1
-                AutoReportModule.SyncState(wmfNames.Wmf(1).NumPlots, StringTable.ReadString(181224), 2, 2, 1, wmfNames.Wmf(1).WmfName, _sectionCount, _rowHeaders, _rulers, _sections, _writer)
-            End If
-            If wmfNames.Wmf(2).NumPlots > 0 Then
-                _writer.FirstSectionTitle = 1
-                _writer.PictureSizeFlag = 1
-                AutoReportModule.SyncState(wmfNames.Wmf(2).NumPlots, StringTable.ReadString(686068), 2, 2, 1, wmfNames.Wmf(2).WmfName, _sectionCount, _rowHeaders, _rulers, _sections, _writer)
-            End If
-            If wmfNames.Wmf(3).NumPlots > 0 Then
-                _writer.FirstSectionTitle = 1
-                _writer.PictureSizeFlag = 1
-                AutoReportModule.SyncState(wmfNames.Wmf(3).NumPlots, StringTable.ReadString(686091), 2, 2, 1, wmfNames.Wmf(3).WmfName, _sectionCount, _rowHeaders, _rulers, _sections, _writer)
-            End If
-            If wmfNames.Wmf(4).NumPlots > 0 Then
-                _writer.FirstSectionTitle = 1
-                _writer.PictureSizeFlag = 1
-                AutoReportModule.SyncState(wmfNames.Wmf(4).NumPlots, StringTable.ReadString(821200), 2, 2, 1, wmfNames.Wmf(4).WmfName, _sectionCount, _rowHeaders, _rulers, _sections, _writer)
-            End If
-            If wmfNames.Wmf(5).NumPlots > 0 Then
-                _writer.FirstSectionTitle = 1
-                _writer.PictureSizeFlag = 1
-                AutoReportModule.SyncState(wmfNames.Wmf(5).NumPlots, StringTable.ReadString(821245), 2, 2, 1, wmfNames.Wmf(5).WmfName, _sectionCount, _rowHeaders, _rulers, _sections, _writer)
-            End If
+            MetaAnalysisPanel.AddPictureSections(wmfNames, _sectionCount, _rowHeaders, _rulers, _sections, _writer)
             ExportFactorRows()
             _panelForm.BuildProcSettingsReport(1, _writer)
 ' This is the shared exit for success and for errors: the output view is restored and the cursor

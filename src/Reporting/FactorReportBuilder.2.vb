@@ -96,31 +96,7 @@ Namespace Reporting
             End If
             ' A picture group is added only if it received plots; both writer flags are set again
             ' before each group.
-            If wmfNames.Wmf(1).NumPlots > 0 Then
-                _writerState.FirstSectionTitle = 1
-                _writerState.PictureSizeFlag = 1
-                AutoReportModule.SyncState(wmfNames.Wmf(1).NumPlots, StringTable.ReadString(181224), 2, 2, 1, wmfNames.Wmf(1).WmfName, _sectionListCount, _forestNotes, _rulers, _sectionLists, _writerState)
-            End If
-            If wmfNames.Wmf(2).NumPlots > 0 Then
-                _writerState.FirstSectionTitle = 1
-                _writerState.PictureSizeFlag = 1
-                AutoReportModule.SyncState(wmfNames.Wmf(2).NumPlots, StringTable.ReadString(686068), 2, 2, 1, wmfNames.Wmf(2).WmfName, _sectionListCount, _forestNotes, _rulers, _sectionLists, _writerState)
-            End If
-            If wmfNames.Wmf(3).NumPlots > 0 Then
-                _writerState.FirstSectionTitle = 1
-                _writerState.PictureSizeFlag = 1
-                AutoReportModule.SyncState(wmfNames.Wmf(3).NumPlots, StringTable.ReadString(686091), 2, 2, 1, wmfNames.Wmf(3).WmfName, _sectionListCount, _forestNotes, _rulers, _sectionLists, _writerState)
-            End If
-            If wmfNames.Wmf(4).NumPlots > 0 Then
-                _writerState.FirstSectionTitle = 1
-                _writerState.PictureSizeFlag = 1
-                AutoReportModule.SyncState(wmfNames.Wmf(4).NumPlots, StringTable.ReadString(821200), 2, 2, 1, wmfNames.Wmf(4).WmfName, _sectionListCount, _forestNotes, _rulers, _sectionLists, _writerState)
-            End If
-            If wmfNames.Wmf(5).NumPlots > 0 Then
-                _writerState.FirstSectionTitle = 1
-                _writerState.PictureSizeFlag = 1
-                AutoReportModule.SyncState(wmfNames.Wmf(5).NumPlots, StringTable.ReadString(821245), 2, 2, 1, wmfNames.Wmf(5).WmfName, _sectionListCount, _forestNotes, _rulers, _sectionLists, _writerState)
-            End If
+            MetaAnalysisPanel.AddPictureSections(wmfNames, _sectionListCount, _forestNotes, _rulers, _sectionLists, _writerState)
             WritePanelItems()
             _panel.BuildProcSettingsReport(1, _writerState)
 ' This is the shared exit for success and for errors: the output view is restored and the cursor

@@ -105,5 +105,21 @@ Namespace Reporting
             analysis.MaterialNames(1) = analysis.Header
             Return True
         End Function
+
+        ''' <summary>
+        ''' Adds a picture section for each of the five plot slots that received plots, titled with the
+        ''' panel's check box for that plot: forest (9), radial (44), L'Abbe (83) and the two funnel
+        ''' plots (103, 106). Both writer flags are set again before each section.
+        ''' </summary>
+        Friend Sub AddPictureSections(ByRef wmfNames As RegressionModule.WmfNameType, ByRef sectionCount As Integer, ByRef notes() As String, ByRef rulers() As Reporting2.RulerType, ByRef sections() As Reporting2.SectionListType, ByRef writer As Reporting2.HeType)
+            Dim titleIds() As Integer = {0, 181224, 686068, 686091, 821200, 821245}
+            For slot As Integer = 1 To 5
+                If wmfNames.Wmf(slot).NumPlots > 0 Then
+                    writer.FirstSectionTitle = 1
+                    writer.PictureSizeFlag = 1
+                    AutoReportModule.SyncState(wmfNames.Wmf(slot).NumPlots, StringTable.ReadString(titleIds(slot)), 2, 2, 1, wmfNames.Wmf(slot).WmfName, sectionCount, notes, rulers, sections, writer)
+                End If
+            Next
+        End Sub
     End Module
 End Namespace
