@@ -39,7 +39,7 @@ Namespace Reporting
             If Len(_options.Material) > 0 Then GoTo lab2
             ApplyConfidenceLimits(_options, _rows)
             BuildResultRows(_options, _rows)
-            ' There are five picture slots, one for each SyncState block below.
+            ' There are five picture slots, one for each section AddPictureSections can add.
             wmfNames.AllocateWmfNames(5)
             SectionIndex = 71
             _valueColumn = 72

@@ -37,7 +37,7 @@ Namespace Reporting
             If Len(_analysis.Material) > 0 Then GoTo lab2
             ComputeStatistics(_analysis, _cells)
             ExpandGroups(_analysis, _cells)
-            ' There are five picture slots, one for each SyncState block below.
+            ' There are five picture slots, one for each section AddPictureSections can add.
             wmfNames.AllocateWmfNames(5)
             _columnIndex = 71
             _leftMargin = 72
