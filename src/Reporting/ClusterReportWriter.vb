@@ -41,7 +41,7 @@ Friend NotInheritable Class ClusterReportWriter
         StringTables2.LoadStringTable(PanelNumber, _labels)
 
         LoadSettings()
-        If Not LoadVariables() Then GoTo L2
+        If Not LoadSurvivalVariables(_panelObjects, 2, _km, _errorMessage) Then GoTo L2
 
         AutoReportModule.ResetDocumentState(_report)
         _rulers = AutoReportModule.PlainRulers(14)
@@ -90,23 +90,9 @@ L2:     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Defau
     ''' percentiles and censor codes as CensorSummaryReport and LifeDataAnalyzer read them).
     ''' </summary>
     Private Sub LoadSettings()
+        LoadSurvivalOptions(_panelObjects, _km)
         With _km
-            ' Censor codes and the treatment of a code that matches neither.
-            .CFail = Trim(CStr(_panelObjects(4).V(0)))
-            .CCensor = Trim(CStr(_panelObjects(5).V(0)))
-            .UnKnownType = CInt(_panelObjects(6).V(0))
-
-            .CLAlpha = SpecialFunctions.ToDouble2(_panelObjects(84).V(0))
-            .CLAlphaStr = Format(100.0 * (1.0 - .CLAlpha), StringTable.ReadString(921568))
-            .ZAlpha = DistributionFunctions.NormalQuantile(1.0 - .CLAlpha / 2.0)
-            .CL_Type = CInt(_panelObjects(69).V(0))
             .HazardVarType = CInt(_panelObjects(70).V(0))
-
-            ' Percentiles are entered as percents and stored as fractions.
-            .NumPercentiles = SeriesModule.BuildSequence(1, CStr(_panelObjects(34).V(0)), .Percentiles, 1.0E-300, 100.0)
-            For index As Integer = 1 To .NumPercentiles
-                .Percentiles(index) /= 100.0
-            Next
 
             ' Kernel-smoothed hazard: kernel, bandwidth and whether the bandwidth is a percent.
             .Kernel = CInt(_panelObjects(36).V(0))
@@ -126,15 +112,6 @@ L2:     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Defau
             End If
             .RandomSeed = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
 
-            ' Panel value 1 maps to 0 and every other value to 2, as the other survival reports
-            ' read this slot.
-            If CInt(_panelObjects(19).V(0)) = 1 Then
-                .DoublePrecision = 0
-            Else
-                .DoublePrecision = 2
-            End If
-            ListSamples.LoadDefaultSizes(.ValueLabels, 0)
-
             ListSamples.AppendPanelPadding(18, _panelObjects, .FmtTime)
             ListSamples.AppendPanelPadding(79, _panelObjects, .FmtPct)
             ListSamples.AppendPanelPadding(35, _panelObjects, .FmtRatio)
@@ -145,6 +122,41 @@ L2:     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Defau
             SpecParser.ParseDistTitle("", .LSurvival, StringTable.ReadString(225716))
             SpecParser.ParseDistTitle("", .LHazardFunction, StringTable.ReadString(226341))
             SpecParser.ParseDistTitle("", .LHazardRate, StringTable.ReadString(226861))
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' The options that the Kaplan-Meier layouts (150 here, 262 of PanelReportBuilder) hold at the
+    ''' same slots: censor codes and the treatment of a code that matches neither (4 to 6),
+    ''' confidence level (84) and limit type (69), percentiles (34) and decimals (19). The overall
+    ''' time extremes start at the opposite ends.
+    ''' </summary>
+    Friend Shared Sub LoadSurvivalOptions(ByVal objects() As Reporting2.PanelObjType, ByRef km As ChartParameterTypes.KMType)
+        With km
+            ' Censor codes and the treatment of a code that matches neither.
+            .CFail = Trim(CStr(objects(4).V(0)))
+            .CCensor = Trim(CStr(objects(5).V(0)))
+            .UnKnownType = CInt(objects(6).V(0))
+
+            .CLAlpha = SpecialFunctions.ToDouble2(objects(84).V(0))
+            .CLAlphaStr = Format(100.0 * (1.0 - .CLAlpha), StringTable.ReadString(921568))
+            .ZAlpha = DistributionFunctions.NormalQuantile(1.0 - .CLAlpha / 2.0)
+            .CL_Type = CInt(objects(69).V(0))
+
+            ' Percentiles are entered as percents and stored as fractions.
+            .NumPercentiles = SeriesModule.BuildSequence(1, CStr(objects(34).V(0)), .Percentiles, 1.0E-300, 100.0)
+            For index As Integer = 1 To .NumPercentiles
+                .Percentiles(index) /= 100.0
+            Next
+
+            ' Panel value 1 maps to 0 and every other value to 2, as the other survival reports
+            ' read this slot.
+            If CInt(objects(19).V(0)) = 1 Then
+                .DoublePrecision = 0
+            Else
+                .DoublePrecision = 2
+            End If
+            ListSamples.LoadDefaultSizes(.ValueLabels, 0)
 
             ' The overall extremes are only ever widened by the rows, so they start at the
             ' opposite ends, as SummarizeGroups starts each group's.
@@ -157,55 +169,58 @@ L2:     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Defau
     End Sub
 
     ''' <summary>
-    ''' Time (slot 1, required), entry time (2), censor (3, read as text), group (7) and frequency
+    ''' Time (slot 1, required), entry time (entrySlot, 2 on layout 150; 0 where the layout has none),
+    ''' censor (3, read as text), group (7) and frequency
     ''' (8) variables, each recorded by its place in Vars and its column number. False when no
     ''' time variable is chosen; the message is then the one LoadSurvivalData gives when no row
     ''' can be used.
     ''' </summary>
-    Private Function LoadVariables() As Boolean
+    Friend Shared Function LoadSurvivalVariables(ByVal objects() As Reporting2.PanelObjType, ByVal entrySlot As Integer, ByRef km As ChartParameterTypes.KMType, ByRef message As String) As Boolean
         Dim chosen(1) As Factors.FactorType
         Dim count As Integer
         Dim vars(0) As Factors.FactorType
 
-        With _km
+        With km
             .NumVars = 0
             count = 0
-            ProcDataHelpers.InitializeFactors(_panelObjects(1).V(0), 0, 0, count, chosen)
+            ProcDataHelpers.InitializeFactors(objects(1).V(0), 0, 0, count, chosen)
             If count = 0 Then
-                _errorMessage = StringTable.ReadString(1157205)
+                message = StringTable.ReadString(1157205)
                 Return False
             End If
-            AddVariable(vars, chosen(1), .TimePos, .TimeVar)
+            AddVariable(km, vars, chosen(1), .TimePos, .TimeVar)
 
             .Time0Pos = 0 : .Time0Var = 0
             .CensorPos = 0 : .CensorVar = 0
             .GroupPos = 0 : .GroupVar = 0
             .FreqPos = 0 : .FreqVar = 0
 
-            count = 0
-            ReDim chosen(1)
-            ProcDataHelpers.InitializeFactors(_panelObjects(2).V(0), 0, 0, count, chosen)
-            If count > 0 Then AddVariable(vars, chosen(1), .Time0Pos, .Time0Var)
+            If entrySlot > 0 Then
+                count = 0
+                ReDim chosen(1)
+                ProcDataHelpers.InitializeFactors(objects(entrySlot).V(0), 0, 0, count, chosen)
+                If count > 0 Then AddVariable(km, vars, chosen(1), .Time0Pos, .Time0Var)
+            End If
 
             count = 0
             ReDim chosen(1)
-            ProcDataHelpers.InitializeFactors(_panelObjects(3).V(0), 0, 0, count, chosen)
-            If count > 0 Then AddVariable(vars, chosen(1), .CensorPos, .CensorVar)
+            ProcDataHelpers.InitializeFactors(objects(3).V(0), 0, 0, count, chosen)
+            If count > 0 Then AddVariable(km, vars, chosen(1), .CensorPos, .CensorVar)
 
             count = 0
             ReDim chosen(1)
-            ProcDataHelpers.InitializeFactors(_panelObjects(7).V(0), 0, 0, count, chosen)
+            ProcDataHelpers.InitializeFactors(objects(7).V(0), 0, 0, count, chosen)
             If count > 0 Then
                 ' Text and numeric group values are both accepted.
                 chosen(1).Var.InternalType = ZENDEZO.Enums._InternalType.TextOrNumeric
-                AddVariable(vars, chosen(1), .GroupPos, .GroupVar)
+                AddVariable(km, vars, chosen(1), .GroupPos, .GroupVar)
                 CellClassifier.SetFactorDefaults(vars(.GroupPos))
             End If
 
             count = 0
             ReDim chosen(1)
-            ProcDataHelpers.InitializeFactors(_panelObjects(8).V(0), 0, 0, count, chosen)
-            If count > 0 Then AddVariable(vars, chosen(1), .FreqPos, .FreqVar)
+            ProcDataHelpers.InitializeFactors(objects(8).V(0), 0, 0, count, chosen)
+            If count > 0 Then AddVariable(km, vars, chosen(1), .FreqPos, .FreqVar)
 
             .Vars = vars
             ReDim .ValueTypes(.NumVars)
@@ -226,28 +241,47 @@ L2:     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Defau
         Return True
     End Function
 
-    Private Sub AddVariable(ByRef vars() As Factors.FactorType, ByRef factor As Factors.FactorType, ByRef position As Integer, ByRef column As Integer)
-        _km.NumVars += 1
-        ReDim Preserve vars(_km.NumVars)
-        vars(_km.NumVars) = CType(factor.Clone(), Factors.FactorType)
-        position = _km.NumVars
+    Private Shared Sub AddVariable(ByRef km As ChartParameterTypes.KMType, ByRef vars() As Factors.FactorType, ByRef factor As Factors.FactorType, ByRef position As Integer, ByRef column As Integer)
+        km.NumVars += 1
+        ReDim Preserve vars(km.NumVars)
+        vars(km.NumVars) = CType(factor.Clone(), Factors.FactorType)
+        position = km.NumVars
         column = factor.Var.VarNo
     End Sub
+
+    ''' <summary>
+    ''' The section writer of a survival module: HazardRatioCalculator.WriteReportSection here,
+    ''' KaplanMeierReports.WriteReportSection for PanelReportBuilder.
+    ''' </summary>
+    Friend Delegate Sub SectionWriter(ByRef section As Integer, ByRef km As ChartParameterTypes.KMType, ByRef rows() As ChartParameterTypes.KMRowType,
+                                      ByRef labels() As String, ByRef rulers() As Reporting2.RulerType,
+                                      ByRef report As Reporting2.HeType, ByRef panel As ZENDEZO.PanelFrm)
 
     ''' <summary>
     ''' Each section whose check box is on, in section order. Sections 1 and 7 list one group, the
     ''' one in GroupCount, so they run once per group in display order.
     ''' </summary>
     Private Sub WriteSections()
-        For section As Integer = 0 To SectionSlots.Length - 1
-            If CInt(_panelObjects(SectionSlots(section)).V(0)) <> 0 Then
-                If section = 1 Or section = 7 Then
-                    For position As Integer = 1 To _km.NumGroups
-                        _km.GroupCount = _km.GOrder(position)
-                        HazardRatioCalculator.WriteReportSection(section, _km, _rows, _labels, _rulers, _report, _panelForm)
+        WriteSurvivalSections(AddressOf HazardRatioCalculator.WriteReportSection, SectionSlots, New Integer() {1, 7}, _panelObjects, _km, _rows, _labels, _rulers, _report, _panelForm)
+    End Sub
+
+    ''' <summary>
+    ''' Runs writer for each section whose check box (slots, in section order) is on; the sections
+    ''' in groupSections list the group in GroupCount and run once per group in display order.
+    ''' </summary>
+    Friend Shared Sub WriteSurvivalSections(ByVal writer As SectionWriter, ByVal slots() As Integer, ByVal groupSections() As Integer,
+                                            ByVal objects() As Reporting2.PanelObjType, ByRef km As ChartParameterTypes.KMType,
+                                            ByRef rows() As ChartParameterTypes.KMRowType, ByRef labels() As String,
+                                            ByRef rulers() As Reporting2.RulerType, ByRef report As Reporting2.HeType, ByVal panel As ZENDEZO.PanelFrm)
+        For section As Integer = 0 To slots.Length - 1
+            If CInt(objects(slots(section)).V(0)) <> 0 Then
+                If Array.IndexOf(groupSections, section) >= 0 Then
+                    For position As Integer = 1 To km.NumGroups
+                        km.GroupCount = km.GOrder(position)
+                        writer(section, km, rows, labels, rulers, report, panel)
                     Next
                 Else
-                    HazardRatioCalculator.WriteReportSection(section, _km, _rows, _labels, _rulers, _report, _panelForm)
+                    writer(section, km, rows, labels, rulers, report, panel)
                 End If
                 ChartHelpers.PollForCancel()
             End If
@@ -283,32 +317,47 @@ L2:     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Defau
             End If
         Next
 
-        Dim labels As LegendStructures.LabelSubstitutesType
+        Dim yLabel As String
         Select Case kind
             Case KMPlotFileModule.PlotKind.NoElement
-                labels.LabelY = _km.LSurvival.Label
+                yLabel = _km.LSurvival.Label
             Case KMPlotFileModule.PlotKind.HeaderText
-                labels.LabelY = _km.LHazardFunction.Label
+                yLabel = _km.LHazardFunction.Label
             Case Else
-                labels.LabelY = _km.LHazardRate.Label
+                yLabel = _km.LHazardRate.Label
         End Select
-        labels.LabelT = labels.LabelY
-        labels.LabelX = _km.TimeName
-        If _km.GroupPos > 0 Then labels.GroupLabel = _km.GroupName
-        labels.LoadVariableInfo(_km.TimeVar, 0, 0)
+        ExportSurvivalPlot(kind, lines, yLabel, commandSlot, titleId, _km, _panelObjects, _panelForm, _rulerIndex, _labels, _rulers, _sectionLists, _report)
+    End Sub
+
+    ''' <summary>
+    ''' Draws the curves in lines against time, for all groups together (check box 24) and one
+    ''' group at a time (25), through the plot command at commandSlot and its edit slot after it,
+    ''' and lists the pages under the text of titleId.
+    ''' </summary>
+    Friend Shared Sub ExportSurvivalPlot(ByVal kind As KMPlotFileModule.PlotKind, ByRef lines() As LegendStructures.LinePlotLineDataType, ByVal yLabel As String,
+                                         ByVal commandSlot As Integer, ByVal titleId As Integer, ByRef km As ChartParameterTypes.KMType,
+                                         ByVal objects() As Reporting2.PanelObjType, ByVal panel As ZENDEZO.PanelFrm, ByRef rulerIndex As Integer,
+                                         ByRef labels() As String, ByRef rulers() As Reporting2.RulerType,
+                                         ByRef sectionLists() As Reporting2.SectionListType, ByRef report As Reporting2.HeType)
+        Dim plotLabels As LegendStructures.LabelSubstitutesType
+        plotLabels.LabelY = yLabel
+        plotLabels.LabelT = plotLabels.LabelY
+        plotLabels.LabelX = km.TimeName
+        If km.GroupPos > 0 Then plotLabels.GroupLabel = km.GroupName
+        plotLabels.LoadVariableInfo(km.TimeVar, 0, 0)
 
         Dim pageCount As Integer = 0
         Dim pageNames() As String = Nothing
         Dim editSlot As Integer = commandSlot + 1
-        If CInt(_panelObjects(24).V(0)) <> 0 Then
-            KMPlotFileModule.ExportTransposedPlots(kind, _km.SampleCount, _km.NumGroups, lines, labels, commandSlot, editSlot, pageCount, pageNames, _panelObjects, _panelForm, "")
+        If CInt(objects(24).V(0)) <> 0 Then
+            KMPlotFileModule.ExportTransposedPlots(kind, km.SampleCount, km.NumGroups, lines, plotLabels, commandSlot, editSlot, pageCount, pageNames, objects, panel, "")
         End If
-        If CInt(_panelObjects(25).V(0)) <> 0 Then
-            KMPlotFileModule.ExportSinglePlot(kind, _km.SampleCount, lines, labels, commandSlot, editSlot, pageCount, pageNames, _panelObjects, _panelForm, "")
+        If CInt(objects(25).V(0)) <> 0 Then
+            KMPlotFileModule.ExportSinglePlot(kind, km.SampleCount, lines, plotLabels, commandSlot, editSlot, pageCount, pageNames, objects, panel, "")
         End If
         If pageCount > 0 Then
-            _report.FirstSectionTitle = 1
-            AutoReportModule.SyncState(pageCount, StringTable.ReadString(titleId), 36, 84, 3, pageNames, _rulerIndex, _labels, _rulers, _sectionLists, _report)
+            report.FirstSectionTitle = 1
+            AutoReportModule.SyncState(pageCount, StringTable.ReadString(titleId), 36, 84, 3, pageNames, rulerIndex, labels, rulers, sectionLists, report)
         End If
     End Sub
 
