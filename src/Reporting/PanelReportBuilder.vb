@@ -1,7 +1,8 @@
 Namespace Reporting
 ''' <summary>
-''' The Kaplan-Meier survival procedure of panel 262 (FormLayouts3 page 262), run on the steps of
-''' KaplanMeierReports. LoadPanelData reads the variables and options of the panel, loads and
+''' The Kaplan-Meier procedure of panel 262 (FormLayouts3 page 262; Enums names it P262_NonDetects),
+''' run on the steps of KaplanMeierReports, which estimate on the times flipped (FlipCons - time).
+''' LoadPanelData reads the variables and options of the panel, loads and
 ''' summarises the rows through PrepareSurvivalData, computes the group tests through
 ''' ComputeLogRankTests, then writes the report sections and the survival plot that the panel's
 ''' check boxes ask for. Its string table (StringTables 262) holds the test names that
@@ -90,6 +91,11 @@ L2:     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Defau
     Private Sub LoadSettings()
         ClusterReportWriter.LoadSurvivalOptions(_panelObjects, _km)
         With _km
+            ' PrepareSurvivalData compares the upper-cased censor cell with the codes, so the
+            ' codes are kept in upper case.
+            .CFail = UCase(.CFail)
+            .CCensor = UCase(.CCensor)
+
             ' Times, probabilities and test statistics: slots 18 and 35 carry the labels of
             ' LifeDataAnalyzer's time and probability formats (its slots 18 and 173), and 85 is
             ' the test statistics' format at the same slot of layout 150.
