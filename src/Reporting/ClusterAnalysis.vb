@@ -565,7 +565,7 @@ Friend Module ClusterAnalysis
     ''' plot settings in 145/146, 148/149 and 176/177). The panel block is the correlation procedure's
     ''' heat-map block moved up by 100 (the same controls and strings), so its slots are mapped onto the
     ''' dendrogram panel as CorrelationAnalysis.MapPanelObjects maps that procedure's, and the work is
-    ''' handed on to CorrelationAnalysis.LoadDendrogramSettings, DendrogramHelpers.PopulateDendrogramParameters
+    ''' handed on to CorrelationAnalysis.WriteHeatMap: LoadDendrogramSettings, DendrogramHelpers.PopulateDendrogramParameters
     ''' (clustering and drawing) and CorrelationAnalysis.WriteDendrogram, as DendrogramReportBuilder writes
     ''' a double dendrogram. The matrix is symmetric, so only the row dendrogram's tables are written.
     ''' </summary>
@@ -611,22 +611,7 @@ Friend Module ClusterAnalysis
             panel(45) = CType(ChartHelpers.DeepCloneObject(objs(plotSlots(kind))), Reporting2.PanelObjType)
             panel(46) = CType(ChartHelpers.DeepCloneObject(objs(plotSlots(kind) + 1)), Reporting2.PanelObjType)
 
-            Dim dendro() As AnalysisModels.DblDendro1Type = Nothing
-            Dim clusters(0) As AnalysisModels.ClusterData
-            AxisScaling2.InitPercentileArrays(2, dendro)
-            ReDim dendro(0).Ruler(10)
-            CorrelationAnalysis.LoadDendrogramSettings(1, panel, corrMat, dendro, clusters, report, panelForm)
-            DendrogramHelpers.PopulateDendrogramParameters(panel, dendro, clusters, panelForm)
-            ChartHelpers.PollForCancel()
-
-            If dendro(0).NumHeatMaps > 0 Then
-                AutoReportModule.WriteSectionList(20, 20, dendro(1).SectionCount, dendro(1).SectionList)
-                report.FirstSectionTitle = 1
-                AutoReportModule.SyncState(dendro(0).NumHeatMaps, StringTable.ReadString(700783), 1, 1, 1, dendro(1).WmfName, dendro(1).SectionCount, titles, dendro(1).Ruler, dendro(1).SectionList, report)
-            End If
-            If dendro(1).ShowClusters = 1 Then CorrelationAnalysis.WriteDendrogram(2, 0, titles, dendro(1), report)
-            If dendro(1).ShowLinkages = 1 Then CorrelationAnalysis.WriteDendrogram(3, 0, titles, dendro(1), report)
-            If dendro(1).ShowDistances = 1 Then CorrelationAnalysis.WriteDendrogram(4, 0, titles, dendro(1), report)
+            CorrelationAnalysis.WriteHeatMap(1, panel, corrMat, titles, report, panelForm)
         Next s
 
     End Sub
