@@ -69,6 +69,9 @@ Partial Friend NotInheritable Class CorrelationAnalysis
         ' Rows between progress notes; 1000 is the interval most row loops of the program use.
         corrMat.ModVal = 1000
 
+        ' Slot 4 is the one list of its own group after the variables, and the missing-value
+        ' deletion the only data setting the steps branch on. Slot 8 sits under the heading text
+        ' that PanelTableReport prints before its Cronbach's alpha (string table 49, entry 11).
         corrMat.MissValDeletion = CInt(_panelObjects(4).V(0))
         corrMat.CronbachsFlag = CInt(_panelObjects(8).V(0))
         ' Table layout slots read as CrosstabBuilder and ReportBuilder3 read the same controls:
