@@ -81,6 +81,8 @@ Partial Friend NotInheritable Class CorrelationAnalysis
         corrMat.CustomColumnWidthString = CStr(_panelObjects(39).V(0))
         corrMat.SplitColumnHeadings = CInt(_panelObjects(35).V(0))
 
+        AutoReportModule.ResetDocumentState(_reportSink)
+
         ' Storage of the matrices in the data window (slots 110 and 111).
         RunCorrelationProcedure(corrMat)
         If Len(_reportTitle) > 0 Then GoTo Terminate
@@ -90,8 +92,9 @@ Partial Friend NotInheritable Class CorrelationAnalysis
         ComputeCorrelations(corrMat)
         ChartHelpers.PollForCancel()
 
-        AutoReportModule.ResetDocumentState(_reportSink)
-
+        ' The two groups of check boxes carry the same labels in the same order (52-58 and 66-72),
+        ' and 59 and 75 share one: the observation counts, kind 8 of a matrix and code 10 of the
+        ' table. 73 and 74 are the table's two p-value rows.
         If _panelObjects(51).V(0) <> 0 Then
             For slot = 52 To 59
                 If _panelObjects(slot).V(0) <> 0 Then WriteCorrelationMatrix(slot - 51, corrMat)
