@@ -106,7 +106,7 @@ Partial Public NotInheritable Class ReferenceIntervals
 					End If
 					RowValues(1) = .SampleCount
 					RowValues(2) = Reporting.ListSamples.FormatNumberValue(.ConfidenceRange, FormatMaskA)
-					RowValues(3) = Reporting.ListSamples.FormatNumberValue(.LowerLimit, FormatMaskD)
+					RowValues(3) = Reporting.ListSamples.FormatNumberValue(.Value4, FormatMaskD)
 					RowValues(4) = Reporting.ListSamples.FormatNumberValue(.LowerLimitLow, FormatMaskE)
 					' Both confidence bounds of a limit share one format mask, so they show the
 					' same number of digits.

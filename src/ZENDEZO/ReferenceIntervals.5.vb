@@ -162,23 +162,23 @@ Partial Public NotInheritable Class ReferenceIntervals
                     RowValues(1) = .Count
 
                     If section = 0 Then
-                        RowValues(2) = ListSamples.FormatNumberValue(.LowerLimit, FormatMaskF)
-                        RowValues(3) = ListSamples.FormatNumberValue(.LowerLimitLL, FormatMaskF)
-                        RowValues(4) = ListSamples.FormatNumberValue(.LowerLimitUL, FormatMaskF)
-                        RowValues(5) = ListSamples.FormatNumberValue(.UpperLimit, FormatMaskF)
-                        RowValues(6) = ListSamples.FormatNumberValue(.UpperLimitLL, FormatMaskF)
-                        RowValues(7) = ListSamples.FormatNumberValue(.UpperLimitUL, FormatMaskF)
+                        RowValues(2) = ListSamples.FormatNumberValue(.LowerValue, FormatMaskF)
+                        RowValues(3) = ListSamples.FormatNumberValue(.MiddleValue, FormatMaskF)
+                        RowValues(4) = ListSamples.FormatNumberValue(.UpperValue, FormatMaskF)
+                        RowValues(5) = ListSamples.FormatNumberValue(.ResLowerValue, FormatMaskF)
+                        RowValues(6) = ListSamples.FormatNumberValue(.ResMiddleValue, FormatMaskF)
+                        RowValues(7) = ListSamples.FormatNumberValue(.ResUpperValue, FormatMaskF)
                     Else
                         ' The transform is read per group row, so FactorsA needs an entry for
                         ' every index from 1 to GroupRowCount.
                         powerTrans = FactorsA(CurrentRow).Var.powertrans
                         addConstant = FactorsA(CurrentRow).Var.addconstant
-                        RowValues(2) = ListSamples.FormatNumberValue(ProcDataHelpers.TransformValue(powerTrans, addConstant, .LowerLimit), FormatMaskF)
-                        RowValues(3) = ListSamples.FormatNumberValue(ProcDataHelpers.TransformValue(powerTrans, addConstant, .LowerLimitLL), FormatMaskF)
-                        RowValues(4) = ListSamples.FormatNumberValue(ProcDataHelpers.TransformValue(powerTrans, addConstant, .LowerLimitUL), FormatMaskF)
-                        RowValues(5) = ListSamples.FormatNumberValue(ProcDataHelpers.TransformValue(powerTrans, addConstant, .UpperLimit), FormatMaskF)
-                        RowValues(6) = ListSamples.FormatNumberValue(ProcDataHelpers.TransformValue(powerTrans, addConstant, .UpperLimitLL), FormatMaskF)
-                        RowValues(7) = ListSamples.FormatNumberValue(ProcDataHelpers.TransformValue(powerTrans, addConstant, .UpperLimitUL), FormatMaskF)
+                        RowValues(2) = ListSamples.FormatNumberValue(ProcDataHelpers.TransformValue(powerTrans, addConstant, .LowerValue), FormatMaskF)
+                        RowValues(3) = ListSamples.FormatNumberValue(ProcDataHelpers.TransformValue(powerTrans, addConstant, .MiddleValue), FormatMaskF)
+                        RowValues(4) = ListSamples.FormatNumberValue(ProcDataHelpers.TransformValue(powerTrans, addConstant, .UpperValue), FormatMaskF)
+                        RowValues(5) = ListSamples.FormatNumberValue(ProcDataHelpers.TransformValue(powerTrans, addConstant, .ResLowerValue), FormatMaskF)
+                        RowValues(6) = ListSamples.FormatNumberValue(ProcDataHelpers.TransformValue(powerTrans, addConstant, .ResMiddleValue), FormatMaskF)
+                        RowValues(7) = ListSamples.FormatNumberValue(ProcDataHelpers.TransformValue(powerTrans, addConstant, .ResUpperValue), FormatMaskF)
                     End If
                 End With
 

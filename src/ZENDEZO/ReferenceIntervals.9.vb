@@ -3,8 +3,8 @@ Partial Public NotInheritable Class ReferenceIntervals
 
 	''' <summary>
 	''' The one-sided counterpart of WriteFifthColumnRows, as WriteFourthColumnRows is of
-	''' WriteThirdColumnRows: the same observation rows and footers, with the one limit that
-	''' TableMode names (1 the upper, any other value the lower) in place of both.
+	''' WriteThirdColumnRows: the same rows and footers, with the one limit that TableMode
+	''' names (1 the upper, any other value the lower) and its confidence limits in place of both.
 	''' </summary>
 	Private Sub WriteSixthColumnRows(ByVal Samp As Integer)
 		' As in the two-sided table, the back-transformed section is written only when IsGrouped
@@ -35,25 +35,19 @@ Partial Public NotInheritable Class ReferenceIntervals
 					End If
 					RowValues(1) = .ObsName
 
-					Dim Limit As Double
-					If TableMode = 1 Then Limit = .ZScoreHigh Else Limit = .ZScoreLow
-					If Samp = 0 Then
-						RowValues(2) = ListSamples.FormatNumberValue(.DataValue, FormatMaskF)
-						RowValues(3) = ListSamples.FormatNumberValue(.ZScore, FormatMaskF)
-						RowValues(4) = ListSamples.FormatNumberValue(.ZScorePredictedValue, FormatMaskF)
-						RowValues(5) = ListSamples.FormatNumberValue(Limit, FormatMaskF)
-						RowValues(6) = ListSamples.FormatNumberValue(.Probability, FormatMaskF)
+					' TableMode 1 shows the upper limit's triple, any other value the lower limit's.
+					Dim Limits(2) As Double
+					If TableMode = 1 Then
+						Limits(0) = .ZScoreLow : Limits(1) = .ZScoreHigh : Limits(2) = .Probability
 					Else
-						Dim TransPower As Integer = FactorsA(CurrentRow).Var.powertrans
-						Dim TransConstant As Double = FactorsA(CurrentRow).Var.addconstant
-						RowValues(2) = ListSamples.FormatNumberValue(ProcDataHelpers.TransformValue(TransPower, TransConstant, .DataValue), FormatMaskF)
-						RowValues(3) = ListSamples.FormatNumberValue(ProcDataHelpers.TransformValue(TransPower, TransConstant, .ZScore), FormatMaskF)
-						RowValues(4) = ListSamples.FormatNumberValue(ProcDataHelpers.TransformValue(TransPower, TransConstant, .ZScorePredictedValue), FormatMaskF)
-						RowValues(5) = ListSamples.FormatNumberValue(ProcDataHelpers.TransformValue(TransPower, TransConstant, Limit), FormatMaskF)
-						RowValues(6) = ListSamples.FormatNumberValue(ProcDataHelpers.TransformValue(TransPower, TransConstant, .Probability), FormatMaskF)
+						Limits(0) = .DataValue : Limits(1) = .ZScore : Limits(2) = .ZScorePredictedValue
 					End If
+					For k As Integer = 0 To 2
+						If Samp = 1 Then Limits(k) = ProcDataHelpers.TransformValue(FactorsA(CurrentRow).Var.powertrans, FactorsA(CurrentRow).Var.addconstant, Limits(k))
+						RowValues(2 + k) = ListSamples.FormatNumberValue(Limits(k), FormatMaskF)
+					Next
 				End With
-				AutoReportModule.AppendValues(RowValues(0), 0, RowValues(1), 0, "", 0, RowValues(2), 0, RowValues(3), 0, RowValues(4), 0, "", 0, RowValues(5), 0, RowValues(6), 0, Document, "", ReportMode)
+				AutoReportModule.AppendValues(RowValues(0), 0, RowValues(1), 0, "", 0, RowValues(2), 0, RowValues(3), 0, RowValues(4), 0, Document, "", ReportMode)
 			Next
 		Next
 
