@@ -103,6 +103,28 @@ Partial Public NotInheritable Class ReferenceIntervals
                 .Probability = StatisticsCalc.InterpolatedPercentile(1, 1 - UpperBound / 2, CodeNumber, highs)
             End If
         End With
+        DrawCellPlots(n, sample, NormalityTestsType.CellName(FactorsA(CurrentRow), CaptionIndex, cellParms, Factors, ExtraCells, cell), column.VarNo)
+    End Sub
+
+    ''' <summary>
+    ''' Draws the histogram (panel box 18, with 28 and 29) and the probability plot (box 19, with
+    ''' 24 and 25) of one cell as the descriptive statistics of the same panel draw them
+    ''' (ReportBuilder8), and adds their files to Captions, counted by ModeCount, which the main
+    ''' routine lists as the plot section.
+    ''' </summary>
+    Private Sub DrawCellPlots(ByVal n As Integer, ByRef sample() As Double, ByVal name As String, ByVal varNo As Integer)
+        If n < 1 Then Exit Sub
+        If PanelObjects(18).V(0) = 0 And PanelObjects(19).V(0) = 0 Then Exit Sub
+        Dim plots As RegressionModule.WmfNameType
+        plots.AllocateWmfNames(2)
+        NormalityTestsType.DrawPlots(PanelObjects, PanelObjects(18).V(0), PanelObjects(19).V(0), n, sample, name, varNo, CaptionIndex, Panel, plots)
+        For kind As Integer = 1 To 2
+            For plot As Integer = 1 To plots.Wmf(kind).NumPlots
+                ModeCount += 1
+                If ModeCount > UBound(Captions) Then ReDim Preserve Captions(ModeCount)
+                Captions(ModeCount) = plots.Wmf(kind).WmfName(plot)
+            Next
+        Next
     End Sub
 
     ''' <summary>
