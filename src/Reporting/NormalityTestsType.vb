@@ -74,7 +74,7 @@ Friend NotInheritable Class NormalityTestsType
     End Function
 
     ''' <summary>Whether the row's break values are those of the cell; without break variables every row is in.</summary>
-    Private Shared Function InCell(ByVal row As Integer, ByVal cell As Integer, ByRef breakParms As Reporting2.BreakParmType, ByRef breakFactors() As Factors.FactorType, ByRef breakTable(,) As Object) As Boolean
+    Friend Shared Function InCell(ByVal row As Integer, ByVal cell As Integer, ByRef breakParms As Reporting2.BreakParmType, ByRef breakFactors() As Factors.FactorType, ByRef breakTable(,) As Object) As Boolean
         For i As Integer = 1 To breakParms.NumVars
             Dim breakValue As Values.ValueType = breakFactors(i).Var
             breakValue.Row = row

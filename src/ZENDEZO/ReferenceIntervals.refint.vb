@@ -23,7 +23,7 @@ Partial Public NotInheritable Class ReferenceIntervals
             cell = 1
         End If
         Dim column As Values.ValueType = FactorsA(CurrentRow).Var
-        Dim sample() As Double = NormalityTestsType.CellValues(column, cell, cellParms, Factors, ExtraCells)
+        Dim sample() As Double = CellSample(column, cell, cellParms)
         Dim n As Integer = sample.Length - 1
 
         With Grid(CurrentRow, ColumnIndex)
@@ -107,6 +107,35 @@ Partial Public NotInheritable Class ReferenceIntervals
     End Sub
 
     ''' <summary>
+    ''' The values of one variable in one break cell from index 1, as NormalityTestsType.CellValues
+    ''' collects them; with a frequency variable (CurrentVar, panel box 3) each row's value counts
+    ''' as many times as the whole part of its frequency, and rows without a frequency are left out.
+    ''' </summary>
+    Private Function CellSample(ByRef column As Values.ValueType, ByVal cell As Integer, ByRef cellParms As Reporting2.BreakParmType) As Double()
+        If CurrentVar.VarNo <= 0 Then Return NormalityTestsType.CellValues(column, cell, cellParms, Factors, ExtraCells)
+        Dim values As New List(Of Double)
+        Dim frequency As Values.ValueType = CurrentVar
+        frequency.InternalType = Enums._InternalType.Numeric
+        For row As Integer = 1 To ProcDataHelpers.GetNonEmptyRowCount()
+            If row Mod 1000 = 0 Then ChartHelpers.PollForCancel()
+            If FilterEvaluator.CanShowRow(row, True) AndAlso NormalityTestsType.InCell(row, cell, cellParms, Factors, ExtraCells) Then
+                column.Row = row
+                frequency.Row = row
+                Dim value As Object = ProcDataHelpers.GetSheetValue(column)
+                Dim count As Object = ProcDataHelpers.GetSheetValue(frequency)
+                If Not column.IsMissing And Not frequency.IsMissing Then
+                    For k As Integer = 1 To CInt(Int(CDbl(count)))
+                        values.Add(CDbl(value))
+                    Next
+                End If
+            End If
+        Next
+        Dim sample(values.Count) As Double
+        values.CopyTo(sample, 1)
+        Return sample
+    End Function
+
+    ''' <summary>
     ''' Draws the histogram (panel box 18, with 28 and 29) and the probability plot (box 19, with
     ''' 24 and 25) of one cell as the descriptive statistics of the same panel draw them
     ''' (ReportBuilder8), and adds their files to Captions, counted by ModeCount, which the main
@@ -163,7 +192,7 @@ Partial Public NotInheritable Class ReferenceIntervals
         For k As Integer = 1 To n
             If k > 1 Then logChoose += Math.Log(CDbl(n - k + 2)) - Math.Log(CDbl(k - 1))
             cdf += Math.Exp(logChoose + (k - 1) * logP + (n - k + 1) * logQ)
-            If cdf <= half Then r = k + 1
+            If cdf <= half Then r = k
             If Not found And cdf >= 1 - half Then
                 s = k
                 found = True
