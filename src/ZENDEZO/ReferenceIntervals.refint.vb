@@ -11,8 +11,8 @@ Partial Public NotInheritable Class ReferenceIntervals
     ''' percentiles at Offsets 2 to 8 (BuildPageThree), and the reference limits at TotalA and
     ''' TotalB with their confidence limits at level 1 - UpperBound, parametric (mean plus the
     ''' normal quantile times the standard deviation), nonparametric (the percentiles, with
-    ''' the order statistics that cover them) and robust (biweight location and scale, with
-    ''' bootstrap confidence limits).
+    ''' the order statistics that cover them) and robust (the same at the biweight location and
+    ''' scale, with bootstrap confidence limits where asked for).
     ''' </summary>
     Private Sub PopulateArray()
         Dim cellParms As Reporting2.BreakParmType = BreakParms
@@ -78,13 +78,13 @@ Partial Public NotInheritable Class ReferenceIntervals
             NonparametricLimit(n, sorted, TotalA, .LowerLimit, .LowerLimitLcl, .LowerLimitUcl)
             NonparametricLimit(n, sorted, TotalB, .UpperLimit, .UpperLimitLcl, .UpperLimitUcl)
 
-            ' Robust limits, bootstrapped only when their tables are asked for.
-            RobustLimits(n, sorted, .DataValue, .ZScoreLow)
-            .ZScore = .DataValue
-            .ZScorePredictedValue = .DataValue
-            .ZScoreHigh = .ZScoreLow
-            .Probability = .ZScoreLow
-            If SkipCount <> 0 And CodeNumber > 0 And n > 1 Then
+            ' Robust limits. Without the bootstrap (box 59 with its count 60 and seed 66) the confidence limits
+            ' of the robust limits are those of normal limits at the robust location and scale.
+            Dim location, scale As Double
+            RobustEstimates(n, sorted, location, scale)
+            ParametricLimit(n, location, scale, TotalA, .DataValue, .ZScore, .ZScorePredictedValue)
+            ParametricLimit(n, location, scale, TotalB, .ZScoreLow, .ZScoreHigh, .Probability)
+            If SkipCount <> 0 And ShowDetails <> 0 And CodeNumber > 0 And n > 1 Then
                 Dim lows(CodeNumber), highs(CodeNumber) As Double
                 Dim resample(n) As Double
                 For b As Integer = 1 To CodeNumber
@@ -93,7 +93,9 @@ Partial Public NotInheritable Class ReferenceIntervals
                         resample(i) = sorted(1 + Math.Min(n - 1, CInt(Int(TextBuilder.NextUniform() * n))))
                     Next
                     ArraySorter.SortLeadingDoubles(n, resample)
-                    RobustLimits(n, resample, lows(b), highs(b))
+                    RobustEstimates(n, resample, location, scale)
+                    lows(b) = location + DistributionFunctions.NormalQuantile(TotalA) * scale
+                    highs(b) = location + DistributionFunctions.NormalQuantile(TotalB) * scale
                 Next
                 ArraySorter.SortLeadingDoubles(CodeNumber, lows)
                 ArraySorter.SortLeadingDoubles(CodeNumber, highs)
@@ -204,16 +206,15 @@ Partial Public NotInheritable Class ReferenceIntervals
     End Sub
 
     ''' <summary>
-    ''' The robust limits at TotalA and TotalB: biweight location T (tuning constant Rank) and
-    ''' biweight scale S (tuning constant Score), each weighing the values by their distance in
-    ''' units of the median absolute deviation over Spread, then T + t(p, n - 1)·S·√(1 + 1/n).
-    ''' The location is iterated until it moves less than Midpoint, or Tally times where set.
+    ''' The robust location and scale of sorted(1..n): biweight location (tuning constant Rank)
+    ''' and biweight scale (tuning constant Score), each weighing the values by their distance in
+    ''' units of the median absolute deviation over Spread. The location is iterated until it
+    ''' moves less than Midpoint (panel box 55).
     ''' </summary>
-    Private Sub RobustLimits(ByVal n As Integer, ByRef sorted() As Double, ByRef lower As Double, ByRef upper As Double)
-        Dim location As Double = StatisticsCalc.InterpolatedPercentile(1, 0.5, n, sorted)
+    Private Sub RobustEstimates(ByVal n As Integer, ByRef sorted() As Double, ByRef location As Double, ByRef scale As Double)
+        location = StatisticsCalc.InterpolatedPercentile(1, 0.5, n, sorted)
+        scale = 0
         Dim mad As Double = MedianDeviation(n, sorted, location) / Spread
-        lower = location
-        upper = location
         If n < 2 Or mad <= 0 Then Exit Sub
         Dim u, w, sumW, sumWX, previous As Double
         Dim iteration As Integer = 0
@@ -231,7 +232,7 @@ Partial Public NotInheritable Class ReferenceIntervals
                 End If
             Next
             If sumW > 0 Then location = sumWX / sumW
-        Loop Until Math.Abs(location - previous) < Midpoint Or (Tally > 0 And iteration >= Tally) Or iteration >= 1000
+        Loop Until Math.Abs(location - previous) < Midpoint Or iteration >= 1000
         Dim top, bottom As Double
         For i As Integer = 1 To n
             u = (sorted(i) - location) / (Score * mad)
@@ -241,12 +242,7 @@ Partial Public NotInheritable Class ReferenceIntervals
             End If
         Next
         If bottom = 0 Then Exit Sub
-        Dim scale As Double = Math.Sqrt(n * top) / Math.Abs(bottom)
-        Dim df As Double = n - 1
-        Dim pLow As Double = TotalA
-        Dim pHigh As Double = TotalB
-        lower = location + DistributionFunctions.ComputeQuantile(pLow, df) * scale * Math.Sqrt(1 + 1.0# / n)
-        upper = location + DistributionFunctions.ComputeQuantile(pHigh, df) * scale * Math.Sqrt(1 + 1.0# / n)
+        scale = Math.Sqrt(n * top) / Math.Abs(bottom)
     End Sub
 
     ''' <summary>The median of |x - center| over values(1..n).</summary>
