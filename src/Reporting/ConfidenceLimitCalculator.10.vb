@@ -15,27 +15,27 @@ Namespace Reporting
             Dim tStat, PVal, tStat2, PVal2 As Double
             ' The field _pageNumber is the loop variable, because rows are matched to the current
             ' group through their Revision.
-            For _pageNumber = 1 To _options.GroupCount
+            For _pageNumber = 1 To _options.Decimals
                 PanelIndex = 0
 
                 Dim Grp2Mean1 As Double = 0
                 Dim Grp2Mean2 As Double = 0
                 Dim Grp2Prop1 As Double = 0
-                Dim Grp1 As Integer = _options.RowCount + _pageNumber
+                Dim Grp1 As Integer = _options.Delay + _pageNumber
 
                 'create array of levels to output based on factor 1 selection
                 'this keeps track of factor 2 output order
-                Dim GrpArr(_options.LastRow) As Integer
+                Dim GrpArr(_options.Mode) As Integer
                 ' Slot 1 always holds the group's own row, just past the level rows. The level
                 ' rows follow it in row order, so the group row prints first.
-                GrpArr(1) = _options.RowCount + _pageNumber
+                GrpArr(1) = _options.Delay + _pageNumber
                 Dim GNumber As Integer = 1
-                Dim tLmax As Integer = _options.RowCount + 1
-                If _options.GroupCount > 1 Then
-                    tLmax = tLmax + _options.GroupCount
+                Dim tLmax As Integer = _options.Delay + 1
+                If _options.Decimals > 1 Then
+                    tLmax = tLmax + _options.Decimals
                 End If
 
-                For Grp2 As Integer = 1 To _options.RowCount
+                For Grp2 As Integer = 1 To _options.Delay
                     If _pageNumber = _rows(Grp2).Revision Then
                         GNumber = GNumber + 1
                         GrpArr(GNumber) = Grp2
@@ -68,7 +68,7 @@ Namespace Reporting
                         tB3 = ""
                         ' An IntervalType other than 0 or 1 leaves this line's value empty. The
                         ' same holds for TestType and Group below.
-                        Select Case _options.IntervalType
+                        Select Case _options.Multiplier
                             Case 0
                                 tB3 = StringTable.ReadString(837569)
                             Case 1
@@ -94,16 +94,16 @@ Namespace Reporting
 
                         If VBrief = 1 Then
                             _factorLabel = StringTable.ReadString(583595)
-                        ElseIf _options.ResponseFactor > 0 Then
-                            _factorLabel = ProcDataHelpers.GetVarDisplayName(_options.Factors(_options.ResponseFactor), _options.LabelMode, 0)
+                        ElseIf _options.Sections > 0 Then
+                            _factorLabel = ProcDataHelpers.GetVarDisplayName(_options.Factors(_options.Sections), _options.Exponent, 0)
                         Else
                             _factorLabel = StringTable.ReadString(525881)
                         End If
 
-                        If _options.GroupCount <= 1 Then
+                        If _options.Decimals <= 1 Then
                             _captionText = ""
                         Else
-                            _captionText = StringTable.ReadString(424612) & ProcDataHelpers.GetVarDisplayName(_options.Factors(_options.GroupFactor), _options.LabelMode, 0) & StringTable.ReadString(279562)
+                            _captionText = StringTable.ReadString(424612) & ProcDataHelpers.GetVarDisplayName(_options.Factors(_options.Periods), _options.Exponent, 0) & StringTable.ReadString(279562)
                         End If
 
                         tB0 = StringTable.ReadString(50523)
@@ -131,14 +131,14 @@ Namespace Reporting
                     ' written once per call, before the first group's rows.
                     If RowDone = 0 Then
                         RowDone = 1
-                        With _rows(_options.LastRow)
+                        With _rows(_options.Mode)
                             ' With VBrief = 1 and a single group, no label cell is written before
                             ' the summary rows.
-                            If VBrief = 1 And _options.GroupCount > 1 Then
+                            If VBrief = 1 And _options.Decimals > 1 Then
                                 AutoReportModule.WriteCell(StringTable.ReadString(1217920), 0, _writer, 1, True, True, "", StringTable.ReadString(50523), 0)
                             End If
                             If VBrief = 0 Then
-                                If _options.GroupCount = 1 Then
+                                If _options.Decimals = 1 Then
                                     AutoReportModule.WriteCell(StringTable.ReadString(622431), 0, _writer, 1, True, True, "", StringTable.ReadString(50523), 0)
                                 Else
                                     AutoReportModule.WriteCell(StringTable.ReadString(1217920), 0, _writer, 1, True, True, "", StringTable.ReadString(50523), 0)
@@ -185,7 +185,7 @@ Namespace Reporting
                             ' summary row, so the 100 moves to the last column here.
                             AutoReportModule.AppendValues(_rowValues(11), 0, _rowValues(12), _options.Decimals, _rowValues(13), _options.Decimals, _rowValues(14), _options.Decimals, _rowValues(15), _options.Decimals, _rowValues(16), _options.Decimals, _rowValues(17), _options.Decimals, _rowValues(10), 0, _rowValues(9), 0, _writer, "", 0)
 
-                            If _options.GroupCount = 1 AndAlso VBrief = 0 Then
+                            If _options.Decimals = 1 AndAlso VBrief = 0 Then
                                 AutoReportModule.WriteCell(StringTable.ReadString(1225594), 0, _writer, 1, True, True, "", StringTable.ReadString(50523), 0)
                             End If
                         End With
@@ -202,9 +202,9 @@ Namespace Reporting
                         If _pageNumber = .Revision Then
                             ' A group caption is written once per group, and only when there is
                             ' more than one group. PanelIndex is reset at the start of each group.
-                            If PanelIndex = 0 And _options.GroupCount > 1 Then
+                            If PanelIndex = 0 And _options.Decimals > 1 Then
                                 PanelIndex = 1
-                                AutoReportModule.WriteCell(StringTable.ReadString(424612) & _options.GroupLabels(_pageNumber) & StringTable.ReadString(279562), 0, _writer, 1, True, True, "", StringTable.ReadString(50523), 0)
+                                AutoReportModule.WriteCell(StringTable.ReadString(424612) & _options.Aliases(_pageNumber) & StringTable.ReadString(279562), 0, _writer, 1, True, True, "", StringTable.ReadString(50523), 0)
                             End If
 
                             _rowValues(1) = .Description
@@ -257,7 +257,7 @@ Namespace Reporting
 
                             ' In brief mode only rows past RowCount print this line, which means
                             ' the group row and not the level rows.
-                            If VBrief = 0 Or J > _options.RowCount Then
+                            If VBrief = 0 Or J > _options.Delay Then
                                 AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), _options.Decimals, _rowValues(3), _options.Decimals, _rowValues(4), _options.Decimals, _rowValues(5), _options.Decimals, _rowValues(6), _options.Decimals, _rowValues(7), _options.Decimals, _rowValues(8), _options.Decimals, _rowValues(9), _options.Decimals, _writer, "", 0)
                             End If
 

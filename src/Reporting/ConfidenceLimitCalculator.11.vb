@@ -77,16 +77,16 @@ Namespace Reporting
                         ' invalid rows leave no gaps. Stage keeps the sheet row.
                         With rows(studyCount)
                             .Title = label
-                            .EndData.Momentum.SampleSize = CDbl(values(settings.Factors(1).Var.VarNo))
-                            .EndData.Momentum.Mean = CDbl(values(settings.Factors(2).Var.VarNo))
-                            .EndData.Momentum.StdDev = CDbl(values(settings.Factors(3).Var.VarNo))
-                            .EndData.Modulus.SampleSize = CDbl(values(settings.Factors(4).Var.VarNo))
-                            .EndData.Modulus.Mean = CDbl(values(settings.Factors(5).Var.VarNo))
-                            .EndData.Modulus.StdDev = CDbl(values(settings.Factors(6).Var.VarNo))
+                            .EndData.EndRelease.Count = CDbl(values(settings.Factors(1).Var.VarNo))
+                            .EndData.EndRelease.Mean = CDbl(values(settings.Factors(2).Var.VarNo))
+                            .EndData.EndRelease.StdDev = CDbl(values(settings.Factors(3).Var.VarNo))
+                            .EndData.StartRelease.Count = CDbl(values(settings.Factors(4).Var.VarNo))
+                            .EndData.StartRelease.Mean = CDbl(values(settings.Factors(5).Var.VarNo))
+                            .EndData.StartRelease.StdDev = CDbl(values(settings.Factors(6).Var.VarNo))
                             ' This is a running total of participants in both arms. CInt rounds at
                             ' every step, so fractional sample sizes can drift.
-                            settings.Precision = CInt(settings.Precision + (.EndData.Modulus.SampleSize + .EndData.Momentum.SampleSize))
-                            .BaseValue = .EndData.Modulus.SampleSize + .EndData.Momentum.SampleSize
+                            settings.Precision = CInt(settings.Precision + (.EndData.StartRelease.Count + .EndData.EndRelease.Count))
+                            .BaseValue = .EndData.StartRelease.Count + .EndData.EndRelease.Count
                             ' Coefficient tracks the largest combined sample size of any single
                             ' study.
                             If .BaseValue > settings.Coefficient Then

@@ -24,7 +24,7 @@ Namespace Reporting
                 If _isPrinting = False Then
                     ' Every row is copied in its own order. Rows up to NumEntries are group 1 and
                     ' the remaining rows are group 2.
-                    _options.Rounding = _options.LastRow
+                    _options.Rounding = _options.Mode
                     ReDim _sampleRecords(_options.Rounding)
                     ReDim _factorLabels(_scatterBuilder.NumGroups)
                     _factorLabels(1) = StringTable.ReadString(828391)
@@ -32,13 +32,13 @@ Namespace Reporting
                     For _columnIndex = 1 To _options.Rounding
                         With _sampleRecords(_columnIndex)
                             .Number = If(_columnIndex <= _options.Delay, 1, 2)
-                            .Label = _rows(_columnIndex).Label
+                            .Label = _rows(_columnIndex).Description
                             ' Buffer is the reverse position. With N = 5, row 1 gets 5 and row 5
                             ' gets 1.
                             .Buffer = _options.Rounding - _columnIndex + 1
-                            .Reserve = _rows(_columnIndex).Estimates(1).Value
-                            .Scale = _rows(_columnIndex).Estimates(1).Lower
-                            .Payload = _rows(_columnIndex).Estimates(1).Upper
+                            .Reserve = _rows(_columnIndex).Restraints(1).Value
+                            .Scale = _rows(_columnIndex).Restraints(1).Lower
+                            .Payload = _rows(_columnIndex).Restraints(1).Upper
                             .BaseValue = _rows(_columnIndex).BaseValue
                             .Index = 1
                         End With
@@ -62,11 +62,11 @@ Namespace Reporting
                                     .Number = _pageNumber
                                     ' The same label is written again for every row of a group.
                                     _factorLabels(.Number) = _options.Aliases(_rows(_columnIndex).Group)
-                                    .Label = _rows(_columnIndex).Label
+                                    .Label = _rows(_columnIndex).Description
                                     .Buffer = _options.Rounding - _marginLeft + 1
-                                    .Reserve = _rows(_columnIndex).Estimates(1).Value
-                                    .Scale = _rows(_columnIndex).Estimates(1).Lower
-                                    .Payload = _rows(_columnIndex).Estimates(1).Upper
+                                    .Reserve = _rows(_columnIndex).Restraints(1).Value
+                                    .Scale = _rows(_columnIndex).Restraints(1).Lower
+                                    .Payload = _rows(_columnIndex).Restraints(1).Upper
                                     .BaseValue = _rows(_columnIndex).BaseValue
                                     ' Index is the group plus one, so index 1 is left for the
                                     ' pooled row.
@@ -83,9 +83,9 @@ Namespace Reporting
                         .Number = _options.Decimals + 1
                         .Label = StringTable.ReadString(525888)
                         .Buffer = _options.Rounding - _marginLeft + 1
-                        .Reserve = _rows(_options.Delay + _options.Decimals + 1).Estimates(1).Value
-                        .Scale = _rows(_options.Delay + _options.Decimals + 1).Estimates(1).Lower
-                        .Payload = _rows(_options.Delay + _options.Decimals + 1).Estimates(1).Upper
+                        .Reserve = _rows(_options.Delay + _options.Decimals + 1).Restraints(1).Value
+                        .Scale = _rows(_options.Delay + _options.Decimals + 1).Restraints(1).Lower
+                        .Payload = _rows(_options.Delay + _options.Decimals + 1).Restraints(1).Upper
                         .BaseValue = _rows(_options.Delay + _options.Decimals + 1).BaseValue
                         .Index = 1
                     End With

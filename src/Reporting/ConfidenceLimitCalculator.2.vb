@@ -23,9 +23,9 @@ Partial Friend NotInheritable Class ConfidenceLimitCalculator
                             ' stores nothing.
                             Select Case _startRow
                                 Case 1
-                                    ProcDataHelpers.StoreDouble(.EndData.Estimate, _columnIndex, _startRow, 0)
+                                    ProcDataHelpers.StoreDouble(.EndData.Distance, _columnIndex, _startRow, 0)
                                 Case 2
-                                    ProcDataHelpers.StoreDouble(.EndData.StandardError, _columnIndex, _startRow, 0)
+                                    ProcDataHelpers.StoreDouble(.EndData.Height, _columnIndex, _startRow, 0)
                                 Case 3
                                     ProcDataHelpers.StoreDouble(.Restraints(1).Lower, _columnIndex, _startRow, 0)
                                 Case 4

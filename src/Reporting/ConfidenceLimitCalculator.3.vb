@@ -109,26 +109,26 @@ Partial Friend NotInheritable Class ConfidenceLimitCalculator
 
                         _rowValues(1) = .Description
 
-                        _rowValues(2) = .EndData.Treatment.Count
-                        _rowValues(3) = ListSamples.FormatNumberValue(.EndData.Treatment.FirstValue, _options.Combination)
-                        _rowValues(4) = ListSamples.FormatNumberValue(.EndData.Treatment.SecondValue, _options.Suffix)
-                        _rowValues(5) = .EndData.Control.Count
+                        _rowValues(2) = .EndData.EndRelease.Count
+                        _rowValues(3) = ListSamples.FormatNumberValue(.EndData.EndRelease.Mean, _options.Combination)
+                        _rowValues(4) = ListSamples.FormatNumberValue(.EndData.EndRelease.StdDev, _options.Suffix)
+                        _rowValues(5) = .EndData.StartRelease.Count
 
-                        _rowValues(6) = ListSamples.FormatNumberValue(.EndData.Control.FirstValue, _options.Combination)
-                        _rowValues(7) = ListSamples.FormatNumberValue(.EndData.Control.SecondValue, _options.Suffix)
+                        _rowValues(6) = ListSamples.FormatNumberValue(.EndData.StartRelease.Mean, _options.Combination)
+                        _rowValues(7) = ListSamples.FormatNumberValue(.EndData.StartRelease.StdDev, _options.Suffix)
 
                         ' -1.7E+308 marks a missing count, so the total starts as that marker and
                         ' is only replaced when both counts are present.
                         totalCount = -1.7E+308
 
-                        If (.EndData.Treatment.Count <> -1.7E+308) And (.EndData.Control.Count <> -1.7E+308) Then
+                        If (.EndData.EndRelease.Count <> -1.7E+308) And (.EndData.StartRelease.Count <> -1.7E+308) Then
                             ' For example, 40 treatment and 38 control give a total of 78.
-                            totalCount = .EndData.Treatment.Count + .EndData.Control.Count
+                            totalCount = .EndData.EndRelease.Count + .EndData.StartRelease.Count
                         End If
 
                         _rowValues(8) = totalCount
 
-                        _rowValues(9) = ListSamples.FormatNumberValue(.EndData.Estimate, _options.CodeEdition)
+                        _rowValues(9) = ListSamples.FormatNumberValue(.EndData.Distance, _options.CodeEdition)
 
                         _rowValues(10) = ListSamples.FormatNumberValue(.EndData.Weight, _options.Comment)
 

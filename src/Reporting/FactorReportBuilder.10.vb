@@ -20,7 +20,7 @@ Namespace Reporting
             Dim HB, h, ca, ZA, LS2, LS4, FN, LS1, LS, Z3a3, HB1, Z3a2, Z3a4, Z3a5, Z3a6 As String
             Dim SS, ppb, SS2, pvb As Double
             With Me
-                For _rowIndex = 1 To _analysis.GroupCount
+                For _rowIndex = 1 To _analysis.Decimals
                     _headerWritten2 = 0
                     kx8 = 0
                     kx9 = 0
@@ -28,14 +28,14 @@ Namespace Reporting
                     ' ki needs one slot more than the group has matching terms, because slot 1 is
                     ' taken by the group's own row. A group with more than TotalRow - 1 matching
                     ' terms would overflow it.
-                    ki = New Integer(_analysis.TotalRow) {}
+                    ki = New Integer(_analysis.Mode) {}
                     ' The first entry is the group's own summary cell, TermCount + group number.
                     ' It therefore prints before that group's terms. For example, with 5 terms,
                     ' group 2 starts at cell 7.
-                    ki(1) = _analysis.TermCount + _rowIndex
+                    ki(1) = _analysis.Delay + _rowIndex
                     ki2 = 1
 
-                    For i = 1 To _analysis.TermCount
+                    For i = 1 To _analysis.Delay
                         If (_rowIndex = _cells(i).Revision) Then
                             ki2 = ki2 + 1
                             ki(ki2) = i
@@ -61,7 +61,7 @@ Namespace Reporting
 
                             ' A format value other than 0 or 1 leaves the label empty rather than
                             ' failing.
-                            Select Case _analysis.ChartFormat
+                            Select Case _analysis.BeamCount
                                 Case 0
                                     h = StringTable.ReadString(1226243)
                                 Case 1
@@ -79,7 +79,7 @@ Namespace Reporting
 
                             ca = ""
 
-                            Select Case _analysis.OrderColumnFormat
+                            Select Case _analysis.Group
                                 Case 0
                                     ca = StringTable.ReadString(1225451)
                                 Case 1
@@ -93,18 +93,18 @@ Namespace Reporting
                             ' it is not.
                             If (Mode = 1) Then
                                 _footerText = StringTable.ReadString(583595)
-                            ElseIf (_analysis.FactorIndex > 0) Then
-                                ._footerText = ProcDataHelpers.GetVarDisplayName(_analysis.FactorTypes(_analysis.FactorIndex), _analysis.LabelFormat, 0)
+                            ElseIf (_analysis.Sections > 0) Then
+                                ._footerText = ProcDataHelpers.GetVarDisplayName(_analysis.Factors(_analysis.Sections), _analysis.Exponent, 0)
                             Else
                                 _footerText = StringTable.ReadString(525881)
                             End If
 
                             ' With a single group there is no group factor to name, so the header
                             ' stays empty.
-                            If (_analysis.GroupCount <= 1) Then
+                            If (_analysis.Decimals <= 1) Then
                                 _header = ""
                             Else
-                                ._header = StringTable.ReadString(424612) & ProcDataHelpers.GetVarDisplayName(_analysis.FactorTypes(_analysis.GroupFactorIndex), _analysis.LabelFormat, 0) & StringTable.ReadString(279562)
+                                ._header = StringTable.ReadString(424612) & ProcDataHelpers.GetVarDisplayName(_analysis.Factors(_analysis.Periods), _analysis.Exponent, 0) & StringTable.ReadString(279562)
                             End If
 
                             HB = StringTable.ReadString(50523)
@@ -132,15 +132,15 @@ Namespace Reporting
                         If (P = 0) Then
                             P = 1
 
-                            With _cells(_analysis.TotalRow)
+                            With _cells(_analysis.Mode)
                                 ' In Mode 1 a heading goes above the total only when there are
                                 ' several groups. In Mode 0 one of two headings is always written,
                                 ' depending on whether there is a single group.
-                                If (Mode = 1 And _analysis.GroupCount > 1) Then
+                                If (Mode = 1 And _analysis.Decimals > 1) Then
                                     AutoReportModule.WriteCell(StringTable.ReadString(1217920), 0, _writerState, 1, True, True, "", StringTable.ReadString(50523), 0)
                                 End If
                                 If (Mode = 0) Then
-                                    If (_analysis.GroupCount = 1) Then
+                                    If (_analysis.Decimals = 1) Then
                                         AutoReportModule.WriteCell(StringTable.ReadString(622431), 0, _writerState, 1, True, True, "", StringTable.ReadString(50523), 0)
                                     Else
                                         AutoReportModule.WriteCell(StringTable.ReadString(1217920), 0, _writerState, 1, True, True, "", StringTable.ReadString(50523), 0)
@@ -188,7 +188,7 @@ Namespace Reporting
 
                                 ' Only the single-group Mode 0 layout writes this extra cell after
                                 ' the total rows.
-                                If (_analysis.GroupCount = 1 AndAlso Mode = 0) Then
+                                If (_analysis.Decimals = 1 AndAlso Mode = 0) Then
                                     AutoReportModule.WriteCell(StringTable.ReadString(1225594), 0, _writerState, 1, True, True, "", StringTable.ReadString(50523), 0)
                                 End If
                             End With
@@ -206,9 +206,9 @@ Namespace Reporting
                             If (_rowIndex = .Revision) Then
                                 ' The group subheading appears only when there is more than one
                                 ' group. _headerWritten2 limits it to once per group.
-                                If (_headerWritten2 = 0 And _analysis.GroupCount > 1) Then
+                                If (_headerWritten2 = 0 And _analysis.Decimals > 1) Then
                                     _headerWritten2 = 1
-                                    AutoReportModule.WriteCell(StringTable.ReadString(424612) & _analysis.GroupNames(_rowIndex) & StringTable.ReadString(279562), 0, _writerState, 1, True, True, "", StringTable.ReadString(50523), 0)
+                                    AutoReportModule.WriteCell(StringTable.ReadString(424612) & _analysis.Aliases(_rowIndex) & StringTable.ReadString(279562), 0, _writerState, 1, True, True, "", StringTable.ReadString(50523), 0)
                                 End If
                                 _rowValues(1) = .Description
                                 _rowValues(2) = ListSamples.FormatNumberValue(.Restraints(1).Value, _analysis.ValueFormat)
@@ -261,7 +261,7 @@ Namespace Reporting
                                 ' In Mode 1 only cells past TermCount (the group rows) are
                                 ' printed. Individual term rows are left out, but their Index = 1
                                 ' second line below still prints.
-                                If (Mode = 0 Or idx > _analysis.TermCount) Then
+                                If (Mode = 0 Or idx > _analysis.Delay) Then
                                     AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), _analysis.ColumnFormat, _rowValues(3), _analysis.ColumnFormat, _rowValues(4), _analysis.ColumnFormat, _rowValues(5), _analysis.ColumnFormat, _rowValues(6), _analysis.ColumnFormat, _rowValues(7), _analysis.ColumnFormat, _rowValues(8), _analysis.ColumnFormat, _rowValues(9), _analysis.ColumnFormat, _writerState, "", 0)
                                 End If
 

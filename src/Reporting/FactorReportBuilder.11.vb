@@ -109,16 +109,16 @@ Partial Friend NotInheritable Class FactorReportBuilder
 
 					With obs(altCount)
 						.Title = part
-						.EndData.Momentum.Camber = CDbl(p(info.Factors(1).Var.VarNo))
-						.EndData.Momentum.Mean = CDbl(p(info.Factors(2).Var.VarNo))
-						.EndData.Momentum.StdDev = CDbl(p(info.Factors(3).Var.VarNo))
-						.EndData.Modulus.Camber = CDbl(p(info.Factors(4).Var.VarNo))
-						.EndData.Modulus.Mean = CDbl(p(info.Factors(5).Var.VarNo))
-						.EndData.Modulus.StdDev = CDbl(p(info.Factors(6).Var.VarNo))
+						.EndData.EndRelease.Count = CDbl(p(info.Factors(1).Var.VarNo))
+						.EndData.EndRelease.Mean = CDbl(p(info.Factors(2).Var.VarNo))
+						.EndData.EndRelease.StdDev = CDbl(p(info.Factors(3).Var.VarNo))
+						.EndData.StartRelease.Count = CDbl(p(info.Factors(4).Var.VarNo))
+						.EndData.StartRelease.Mean = CDbl(p(info.Factors(5).Var.VarNo))
+						.EndData.StartRelease.StdDev = CDbl(p(info.Factors(6).Var.VarNo))
 						' CInt rounds the running total at each step with banker's rounding, so a
 						' first row totalling 2.5 adds 2, not 3.
-						info.Precision = CInt(info.Precision + (.EndData.Modulus.Camber + .EndData.Momentum.Camber))
-						.BaseValue = .EndData.Modulus.Camber + .EndData.Momentum.Camber
+						info.Precision = CInt(info.Precision + (.EndData.StartRelease.Count + .EndData.EndRelease.Count))
+						.BaseValue = .EndData.StartRelease.Count + .EndData.EndRelease.Count
 
 						' Coefficient starts at 0, so it only ever holds a positive maximum.
 						If .BaseValue > info.Coefficient Then

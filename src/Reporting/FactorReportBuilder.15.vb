@@ -25,7 +25,7 @@ Partial Friend NotInheritable Class FactorReportBuilder
             ' When not dirty, every row in AllRows is copied in order. Rows up to NumStudies go in
             ' group 1 and the rest go in group 2.
             If _isDirty = False Then
-                _analysis.TotalRows = _analysis.AllRows
+                _analysis.TotalRows = _analysis.Mode
                 'Setup UserData
                 ReDim _sectionRows(_analysis.TotalRows)
                 ReDim _groupLabels(_scatPlotMaker.NumGroups)
@@ -33,18 +33,18 @@ Partial Friend NotInheritable Class FactorReportBuilder
                 _groupLabels(2) = StringTable.ReadString(622431)
                 'Setup the Data
                 For _bottomMargin = 1 To _analysis.TotalRows
-                    If _bottomMargin <= _analysis.NumStudies Then
+                    If _bottomMargin <= _analysis.Delay Then
                         _sectionRows(_bottomMargin).Number = 1
                     Else
                         _sectionRows(_bottomMargin).Number = 2
                     End If
-                    _sectionRows(_bottomMargin).Label = _cells(_bottomMargin).Label
+                    _sectionRows(_bottomMargin).Label = _cells(_bottomMargin).Description
                     ' Buffer counts down from the top. With TotalRows = 5, rows 1 to 5 get 5, 4,
                     ' 3, 2, 1.
                     _sectionRows(_bottomMargin).Buffer = _analysis.TotalRows - _bottomMargin + 1
-                    _sectionRows(_bottomMargin).Reserve = _cells(_bottomMargin).Estimates(1).Value
-                    _sectionRows(_bottomMargin).Scale = _cells(_bottomMargin).Estimates(1).Lower
-                    _sectionRows(_bottomMargin).Payload = _cells(_bottomMargin).Estimates(1).Upper
+                    _sectionRows(_bottomMargin).Reserve = _cells(_bottomMargin).Restraints(1).Value
+                    _sectionRows(_bottomMargin).Scale = _cells(_bottomMargin).Restraints(1).Lower
+                    _sectionRows(_bottomMargin).Payload = _cells(_bottomMargin).Restraints(1).Upper
                     _sectionRows(_bottomMargin).BaseValue = _cells(_bottomMargin).BaseValue
                     _sectionRows(_bottomMargin).Index = 1
                 Next _bottomMargin
@@ -52,7 +52,7 @@ Partial Friend NotInheritable Class FactorReportBuilder
             Else
                 ' This path keeps only the studies plus one pooled row, so any subtotal cells are
                 ' not shown as rows.
-                _analysis.TotalRows = _analysis.NumStudies + 1
+                _analysis.TotalRows = _analysis.Delay + 1
                 'Setup UserData
                 ReDim _sectionRows(_analysis.TotalRows)
                 ReDim _groupLabels(_scatPlotMaker.NumGroups)
@@ -62,17 +62,17 @@ Partial Friend NotInheritable Class FactorReportBuilder
                 ' Going group by group, then study by study, sorts the rows by group and keeps the
                 ' study order within each group. _headerHeight is the next free row. Only studies
                 ' whose GroupIndex matches a group number are placed.
-                For _rowIndex = 1 To _analysis.NumGroups
-                    For _bottomMargin = 1 To _analysis.NumStudies
-                        If _cells(_bottomMargin).GroupIndex = _rowIndex Then
+                For _rowIndex = 1 To _analysis.Decimals
+                    For _bottomMargin = 1 To _analysis.Delay
+                        If _cells(_bottomMargin).Revision = _rowIndex Then
                             _headerHeight = _headerHeight + 1
                             _sectionRows(_headerHeight).Number = _rowIndex
-                            _groupLabels(_sectionRows(_headerHeight).Number) = _analysis.GroupNames(_cells(_bottomMargin).GroupIndex)
-                            _sectionRows(_headerHeight).Label = _cells(_bottomMargin).Label
+                            _groupLabels(_sectionRows(_headerHeight).Number) = _analysis.Aliases(_cells(_bottomMargin).Revision)
+                            _sectionRows(_headerHeight).Label = _cells(_bottomMargin).Description
                             _sectionRows(_headerHeight).Buffer = _analysis.TotalRows - _headerHeight + 1
-                            _sectionRows(_headerHeight).Reserve = _cells(_bottomMargin).Estimates(1).Value
-                            _sectionRows(_headerHeight).Scale = _cells(_bottomMargin).Estimates(1).Lower
-                            _sectionRows(_headerHeight).Payload = _cells(_bottomMargin).Estimates(1).Upper
+                            _sectionRows(_headerHeight).Reserve = _cells(_bottomMargin).Restraints(1).Value
+                            _sectionRows(_headerHeight).Scale = _cells(_bottomMargin).Restraints(1).Lower
+                            _sectionRows(_headerHeight).Payload = _cells(_bottomMargin).Restraints(1).Upper
                             _sectionRows(_headerHeight).BaseValue = _cells(_bottomMargin).BaseValue
                             ' Index is the group number plus 1, because Index 1 is kept for the
                             ' pooled row below.
@@ -81,15 +81,15 @@ Partial Friend NotInheritable Class FactorReportBuilder
                     Next _bottomMargin
                 Next _rowIndex
                 _headerHeight = _headerHeight + 1
-                _sectionRows(_headerHeight).Number = _analysis.NumGroups + 1
+                _sectionRows(_headerHeight).Number = _analysis.Decimals + 1
                 _sectionRows(_headerHeight).Label = StringTable.ReadString(525888)
                 _sectionRows(_headerHeight).Buffer = _analysis.TotalRows - _headerHeight + 1
                 ' The pooled estimate is the cell after the studies and one cell per group. With
                 ' 10 studies and 3 groups it is cell 14.
-                _sectionRows(_headerHeight).Reserve = _cells(_analysis.NumStudies + _analysis.NumGroups + 1).Estimates(1).Value
-                _sectionRows(_headerHeight).Scale = _cells(_analysis.NumStudies + _analysis.NumGroups + 1).Estimates(1).Lower
-                _sectionRows(_headerHeight).Payload = _cells(_analysis.NumStudies + _analysis.NumGroups + 1).Estimates(1).Upper
-                _sectionRows(_headerHeight).BaseValue = _cells(_analysis.NumStudies + _analysis.NumGroups + 1).BaseValue
+                _sectionRows(_headerHeight).Reserve = _cells(_analysis.Delay + _analysis.Decimals + 1).Restraints(1).Value
+                _sectionRows(_headerHeight).Scale = _cells(_analysis.Delay + _analysis.Decimals + 1).Restraints(1).Lower
+                _sectionRows(_headerHeight).Payload = _cells(_analysis.Delay + _analysis.Decimals + 1).Restraints(1).Upper
+                _sectionRows(_headerHeight).BaseValue = _cells(_analysis.Delay + _analysis.Decimals + 1).BaseValue
                 _sectionRows(_headerHeight).Index = 1
                 _scatPlotMaker.NumRows = _analysis.TotalRows
             End If
@@ -112,22 +112,22 @@ Partial Friend NotInheritable Class FactorReportBuilder
             XY(F) = CDbl(PlotFormFactory.GenerateRandomValue(0, 1, False))
         Next F
         ReDim ForestPlotIn.XYData(ForestPlotIn.SPL.NumRows)
-        ReDim ForestPlotIn.SPL.GroupName(_analysis.NumGroups)
-        For K1 = 1 To _analysis.NumGroups
+        ReDim ForestPlotIn.SPL.GroupName(_analysis.Decimals)
+        For K1 = 1 To _analysis.Decimals
             ForestPlotIn.SPL.GroupName(K1) = _groupLabels(K1)
         Next K1
         ' One slot more than the groups, so the last name can label the overall row.
-        ReDim ForestPlotIn.SPL.Grp1Name(_analysis.NumGroups + 1)
+        ReDim ForestPlotIn.SPL.Grp1Name(_analysis.Decimals + 1)
         If ForestPlotIn.SPL.NumGrp2s = 1 Then
-            For L = 1 To _analysis.NumGroups
+            For L = 1 To _analysis.Decimals
                 ForestPlotIn.SPL.Grp1Name(L) = StringTable.ReadString(1219656) + L.ToString
             Next L
-            ForestPlotIn.SPL.Grp1Name(_analysis.NumGroups + 1) = StringTable.ReadString(181901)
+            ForestPlotIn.SPL.Grp1Name(_analysis.Decimals + 1) = StringTable.ReadString(181901)
         Else
-            For N = 1 To _analysis.NumGroups
+            For N = 1 To _analysis.Decimals
                 ForestPlotIn.SPL.Grp1Name(N) = StringTable.ReadString(62041) + N.ToString
             Next N
-            ForestPlotIn.SPL.Grp1Name(_analysis.NumGroups + 1) = StringTable.ReadString(181901)
+            ForestPlotIn.SPL.Grp1Name(_analysis.Decimals + 1) = StringTable.ReadString(181901)
         End If
         'SPL.Y Label
         Select Case _forestSubType
@@ -142,13 +142,13 @@ Partial Friend NotInheritable Class FactorReportBuilder
             Case Else
                 SpInParms.Labels.LabelY = StringTable.ReadString(1216939)
         End Select
-        If _analysis.StudyFactor > 0 Then
-            SpInParms.Labels.LabelX = ProcDataHelpers.GetVarDisplayName(_analysis.FactorTypes(_analysis.StudyFactor), _analysis.LabelFormat, 0)
+        If _analysis.Sections > 0 Then
+            SpInParms.Labels.LabelX = ProcDataHelpers.GetVarDisplayName(_analysis.Factors(_analysis.Sections), _analysis.Exponent, 0)
         Else
             SpInParms.Labels.LabelX = StringTable.ReadString(1219656)
         End If
-        If _analysis.NumGroups > 1 Then
-            SpInParms.Labels.GroupLabel = ProcDataHelpers.GetVarDisplayName(_analysis.FactorTypes(_analysis.GroupFactor), _analysis.LabelFormat, 0)
+        If _analysis.Decimals > 1 Then
+            SpInParms.Labels.GroupLabel = ProcDataHelpers.GetVarDisplayName(_analysis.Factors(_analysis.Periods), _analysis.Exponent, 0)
         Else
             SpInParms.Labels.GroupLabel = StringTable.ReadString(1219656)
         End If
@@ -173,7 +173,7 @@ Partial Friend NotInheritable Class FactorReportBuilder
             Inx(IN2) = CInt(_sectionRows(IN2).BaseValue)
         Next IN2
         ' The pooled row gets group NumGroups + 1 and X = TotalRows, and no Text is set for it.
-        ForestPlotIn.XYData(_analysis.TotalRows).Grp1 = _analysis.NumGroups + 1
+        ForestPlotIn.XYData(_analysis.TotalRows).Grp1 = _analysis.Decimals + 1
         ForestPlotIn.XYData(_analysis.TotalRows).Grp2 = 1
         ForestPlotIn.XYData(_analysis.TotalRows).Group = _analysis.TotalRows
         ForestPlotIn.XYData(_analysis.TotalRows).Y = _sectionRows(_analysis.TotalRows).Reserve

@@ -100,27 +100,27 @@ Namespace Reporting
                             End If
 
                             _rowValues(1) = .Description
-                            _rowValues(2) = .EndData.Group1.Count
+                            _rowValues(2) = .EndData.EndRelease.Count
                             ' Means and deviations are formatted with separate settings, so one
                             ' can change without the other.
-                            _rowValues(3) = ListSamples.FormatNumberValue(.EndData.Group1.Mean, _analysis.Combination)
-                            _rowValues(4) = ListSamples.FormatNumberValue(.EndData.Group1.StdDev, _analysis.Suffix)
-                            _rowValues(5) = .EndData.Group2.Count
-                            _rowValues(6) = ListSamples.FormatNumberValue(.EndData.Group2.Mean, _analysis.Combination)
-                            _rowValues(7) = ListSamples.FormatNumberValue(.EndData.Group2.StdDev, _analysis.Suffix)
+                            _rowValues(3) = ListSamples.FormatNumberValue(.EndData.EndRelease.Mean, _analysis.Combination)
+                            _rowValues(4) = ListSamples.FormatNumberValue(.EndData.EndRelease.StdDev, _analysis.Suffix)
+                            _rowValues(5) = .EndData.StartRelease.Count
+                            _rowValues(6) = ListSamples.FormatNumberValue(.EndData.StartRelease.Mean, _analysis.Combination)
+                            _rowValues(7) = ListSamples.FormatNumberValue(.EndData.StartRelease.StdDev, _analysis.Suffix)
 
                             ' -1.7E+308 marks a missing value. The total takes it whenever either
                             ' group count is missing. When both are present it is their sum, so
                             ' counts of 12 and 15 give 27.
                             totalCount = -1.7E+308
-                            If Not (.EndData.Group1.Count = -1.7E+308) And Not (.EndData.Group2.Count = -1.7E+308) Then
-                                totalCount = .EndData.Group1.Count + .EndData.Group2.Count
+                            If Not (.EndData.EndRelease.Count = -1.7E+308) And Not (.EndData.StartRelease.Count = -1.7E+308) Then
+                                totalCount = .EndData.EndRelease.Count + .EndData.StartRelease.Count
                             End If
                             _rowValues(8) = totalCount
 
-                            _rowValues(9) = ListSamples.FormatNumberValue(.EndData.Difference, _analysis.CodeEdition)
-                            _rowValues(10) = ListSamples.FormatNumberValue(.EndData.StdDev, _analysis.Comment)
-                            _rowValues(11) = ListSamples.FormatNumberValue(.EndData.Statistic, _analysis.Comment)
+                            _rowValues(9) = ListSamples.FormatNumberValue(.EndData.Distance, _analysis.CodeEdition)
+                            _rowValues(10) = ListSamples.FormatNumberValue(.EndData.Pitch, _analysis.Comment)
+                            _rowValues(11) = ListSamples.FormatNumberValue(.EndData.Tension, _analysis.Comment)
                             _rowValues(12) = ListSamples.FormatNumberValue(.EndData.Probability, _analysis.Comment)
 
                             If .Index = 1 Then

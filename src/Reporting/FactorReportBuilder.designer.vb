@@ -27,9 +27,9 @@ Partial Friend NotInheritable Class FactorReportBuilder
                         If GlobalSettings.CurrentProcDataStorage.ItemIsActive(_pageCount) Then
                             Select Case _pageCount
                                 Case 1
-                                    ProcDataHelpers.StoreDouble(.EndData.Stage3, _bottomMargin, _pageCount, 0)
+                                    ProcDataHelpers.StoreDouble(.EndData.Tension, _bottomMargin, _pageCount, 0)
                                 Case 2
-                                    ProcDataHelpers.StoreDouble(.EndData.Stage2, _bottomMargin, _pageCount, 0)
+                                    ProcDataHelpers.StoreDouble(.EndData.Height, _bottomMargin, _pageCount, 0)
                                 Case 3
                                     ProcDataHelpers.StoreDouble(.Restraints(1).Lower, _bottomMargin, _pageCount, 0)
                                 Case 4
