@@ -142,7 +142,7 @@ Partial Friend NotInheritable Class FactorReportBuilder
 
     End Sub
 
-    Private Sub ExpandGroups(ByRef d As AnalysisInput, ByRef a As RowItem())
+    Private Sub ExpandGroups(ByRef d As MetaDataModel.AnalysisInput, ByRef a As RowItem())
 
         ' Rows 1 to Delay are the single comparisons, then one row per response when Decimals > 1,
         ' then the pooled row.
@@ -250,7 +250,7 @@ Partial Friend NotInheritable Class FactorReportBuilder
 
     End Sub
 
-    Private Sub ComputeStatistics(ByRef d As AnalysisInput, ByRef a As RowItem())
+    Private Sub ComputeStatistics(ByRef d As MetaDataModel.AnalysisInput, ByRef a As RowItem())
 
         Reset(a(0).SectionList(_panelCount))
 
