@@ -76,7 +76,7 @@ Namespace Reporting
                         End Select
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(822132), 0, tB3, 0, _writer, 1)
 
-                        Select Case _options.TestType
+                        Select Case _options.Dimension
                             Case 0
                                 AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1225165), 0, StringTable.ReadString(1224900), 0, _writer, 3)
                             Case 1
@@ -113,7 +113,7 @@ Namespace Reporting
                         Fmtp = StringTable.ReadString(130270)
                         FmtT = StringTable.ReadString(85551)
                         FmtX = StringTable.ReadString(85614)
-                        FmtPr = StringTable.ReadString(982811) & _options.ConfidenceText & StringTable.ReadString(1225477)
+                        FmtPr = StringTable.ReadString(982811) & _options.ProjectName & StringTable.ReadString(1225477)
                         tB4 = StringTable.ReadString(1219047)
                         tB5 = StringTable.ReadString(582292)
                         xB1 = StringTable.ReadString(1225500)

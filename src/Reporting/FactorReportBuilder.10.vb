@@ -70,7 +70,7 @@ Namespace Reporting
 
                             AutoReportModule.AppendFormattedNumber(StringTable.ReadString(822198), 0, h, 0, _writerState, 1)
 
-                            Select Case _analysis.DepVarFormat
+                            Select Case _analysis.Dimension
                                 Case 0
                                     AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1225165), 0, StringTable.ReadString(1224900), 0, _writerState, 3)
                                 Case 1
@@ -114,7 +114,7 @@ Namespace Reporting
 
                             LS4 = StringTable.ReadString(85551)
                             LS = StringTable.ReadString(85614)
-                            ZA = StringTable.ReadString(982811) & _analysis.XColumns & StringTable.ReadString(1226301)
+                            ZA = StringTable.ReadString(982811) & _analysis.ProjectName & StringTable.ReadString(1226301)
 
                             HB1 = StringTable.ReadString(1219047)
                             Z3a2 = StringTable.ReadString(582292)

@@ -5,17 +5,13 @@ Partial Module MetaDataModel
     Partial Structure AnalysisInput
         Public GroupCount As Integer
         Public RowCount As Integer
-        Public TestType As Integer
-        Public ConfidenceText As String
         Public ValueFormat As String
         Public SEFormat As String
         Public StatFormat As String
         Public ProbFormat As String
         Public CountFormat As String
-        Public DepVarFormat As String
         Public LabelFormat As String
         Public GroupFactorIndex As Integer
-        Public XColumns As Double
         Public ColumnFormat As String
         Public GroupNames() As String
         Public TotalRows As Integer
