@@ -66,8 +66,8 @@ Namespace Reporting
                         _yAxisTitle = StringTable.ReadString(834020)
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1225402), 0, _writer)
                         tB3 = ""
-                        ' An IntervalType other than 0 or 1 leaves this line's value empty. The
-                        ' same holds for TestType and Group below.
+                        ' A Multiplier other than 0 or 1 leaves this line's value empty. The
+                        ' same holds for Dimension and Group below.
                         Select Case _options.Multiplier
                             Case 0
                                 tB3 = StringTable.ReadString(837569)
@@ -127,7 +127,7 @@ Namespace Reporting
                         AutoReportModule.InvokeWithArguments(_factorLabel, 0, xB2, 0, tB1, 0, FmtT, 0, FmtX, 0, xB4, 0, xB5, 0, tB4, 0, tB5, 0, _writer)
                     End If
 
-                    ' The two summary rows come from the last row, _rows(LastRow). They are
+                    ' The two summary rows come from the last row, _rows(Mode). They are
                     ' written once per call, before the first group's rows.
                     If RowDone = 0 Then
                         RowDone = 1
@@ -255,7 +255,7 @@ Namespace Reporting
 
                             End If
 
-                            ' In brief mode only rows past RowCount print this line, which means
+                            ' In brief mode only rows past Delay print this line, which means
                             ' the group row and not the level rows.
                             If VBrief = 0 Or J > _options.Delay Then
                                 AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), _options.Decimals, _rowValues(3), _options.Decimals, _rowValues(4), _options.Decimals, _rowValues(5), _options.Decimals, _rowValues(6), _options.Decimals, _rowValues(7), _options.Decimals, _rowValues(8), _options.Decimals, _rowValues(9), _options.Decimals, _writer, "", 0)

@@ -56,12 +56,12 @@ Namespace Reporting
                     ' order in _rows. _marginLeft is the running output position here.
                     For _pageNumber = 1 To _options.Decimals
                         For _columnIndex = 1 To _options.Delay
-                            If _rows(_columnIndex).Group = _pageNumber Then
+                            If _rows(_columnIndex).Revision = _pageNumber Then
                                 _marginLeft = _marginLeft + 1
                                 With _sampleRecords(_marginLeft)
                                     .Number = _pageNumber
                                     ' The same label is written again for every row of a group.
-                                    _factorLabels(.Number) = _options.Aliases(_rows(_columnIndex).Group)
+                                    _factorLabels(.Number) = _options.Aliases(_rows(_columnIndex).Revision)
                                     .Label = _rows(_columnIndex).Description
                                     .Buffer = _options.Rounding - _marginLeft + 1
                                     .Reserve = _rows(_columnIndex).Restraints(1).Value

@@ -26,10 +26,10 @@ Namespace Reporting
                     kx9 = 0
 
                     ' ki needs one slot more than the group has matching terms, because slot 1 is
-                    ' taken by the group's own row. A group with more than TotalRow - 1 matching
+                    ' taken by the group's own row. A group with more than Mode - 1 matching
                     ' terms would overflow it.
                     ki = New Integer(_analysis.Mode) {}
-                    ' The first entry is the group's own summary cell, TermCount + group number.
+                    ' The first entry is the group's own summary cell, Delay + group number.
                     ' It therefore prints before that group's terms. For example, with 5 terms,
                     ' group 2 starts at cell 7.
                     ki(1) = _analysis.Delay + _rowIndex
@@ -89,7 +89,7 @@ Namespace Reporting
                             AutoReportModule.AppendFormattedNumber(StringTable.ReadString(820188), 0, ca, 0, _writerState, 1)
 
                             ' Mode 1 uses a fixed footer label. Otherwise the selected factor's
-                            ' display name is used when FactorIndex > 0, or a default label when
+                            ' display name is used when Sections > 0, or a default label when
                             ' it is not.
                             If (Mode = 1) Then
                                 _footerText = StringTable.ReadString(583595)
@@ -258,7 +258,7 @@ Namespace Reporting
 
                                 End If
 
-                                ' In Mode 1 only cells past TermCount (the group rows) are
+                                ' In Mode 1 only cells past Delay (the group rows) are
                                 ' printed. Individual term rows are left out, but their Index = 1
                                 ' second line below still prints.
                                 If (Mode = 0 Or idx > _analysis.Delay) Then
@@ -277,7 +277,7 @@ Namespace Reporting
 
                 Next
             End With
-            ' Layout is applied once, after all groups. This happens even when GroupCount is 0 and
+            ' Layout is applied once, after all groups. This happens even when Decimals is 0 and
             ' no rows were written.
             AutoReportModule.ApplyKeepTogetherLayout(_writerState, MatrixPrintHelpers.Defaults.Center, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
 

@@ -22,7 +22,7 @@ Partial Friend NotInheritable Class FactorReportBuilder
         ' Rows are rebuilt only when _forestCount is 1. Otherwise the _sectionRows and TotalRows
         ' left from an earlier call are used as they are.
         If _forestCount = 1 Then
-            ' When not dirty, every row in AllRows is copied in order. Rows up to NumStudies go in
+            ' When not dirty, every row up to Mode is copied in order. Rows up to Delay go in
             ' group 1 and the rest go in group 2.
             If _isDirty = False Then
                 _analysis.TotalRows = _analysis.Mode
@@ -61,7 +61,7 @@ Partial Friend NotInheritable Class FactorReportBuilder
                 _headerHeight = 0
                 ' Going group by group, then study by study, sorts the rows by group and keeps the
                 ' study order within each group. _headerHeight is the next free row. Only studies
-                ' whose GroupIndex matches a group number are placed.
+                ' whose Revision matches a group number are placed.
                 For _rowIndex = 1 To _analysis.Decimals
                     For _bottomMargin = 1 To _analysis.Delay
                         If _cells(_bottomMargin).Revision = _rowIndex Then
@@ -172,7 +172,7 @@ Partial Friend NotInheritable Class FactorReportBuilder
             ' CInt rounds to the nearest integer, and halves go to the even number.
             Inx(IN2) = CInt(_sectionRows(IN2).BaseValue)
         Next IN2
-        ' The pooled row gets group NumGroups + 1 and X = TotalRows, and no Text is set for it.
+        ' The pooled row gets group Decimals + 1 and X = TotalRows, and no Text is set for it.
         ForestPlotIn.XYData(_analysis.TotalRows).Grp1 = _analysis.Decimals + 1
         ForestPlotIn.XYData(_analysis.TotalRows).Grp2 = 1
         ForestPlotIn.XYData(_analysis.TotalRows).Group = _analysis.TotalRows

@@ -121,7 +121,7 @@ Namespace Reporting
                             _rowValues(9) = ListSamples.FormatNumberValue(.EndData.Distance, _analysis.CodeEdition)
                             _rowValues(10) = ListSamples.FormatNumberValue(.EndData.Pitch, _analysis.Comment)
                             _rowValues(11) = ListSamples.FormatNumberValue(.EndData.Tension, _analysis.Comment)
-                            _rowValues(12) = ListSamples.FormatNumberValue(.EndData.Probability, _analysis.Comment)
+                            _rowValues(12) = ListSamples.FormatNumberValue(.EndData.Height, _analysis.Comment)
 
                             If .Index = 1 Then
                                 _rowValues(2) = ""
