@@ -171,7 +171,7 @@ Namespace Reporting
                                 ' The total row's count column always shows 100.
                                 _rowValues(9) = ListSamples.FormatNumberValue(100, _analysis.CountFormat)
 
-                                AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), _analysis.ColumnFormat, _rowValues(3), _analysis.ColumnFormat, _rowValues(4), _analysis.ColumnFormat, _rowValues(5), _analysis.ColumnFormat, _rowValues(6), _analysis.ColumnFormat, _rowValues(7), _analysis.ColumnFormat, _rowValues(9), 0, _rowValues(10), 0, _writerState, "", 0)
+                                AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), _analysis.Rows, _rowValues(3), _analysis.Rows, _rowValues(4), _analysis.Rows, _rowValues(5), _analysis.Rows, _rowValues(6), _analysis.Rows, _rowValues(7), _analysis.Rows, _rowValues(9), 0, _rowValues(10), 0, _writerState, "", 0)
 
                                 _rowValues(11) = StringTable.ReadString(582292)
 
@@ -184,7 +184,7 @@ Namespace Reporting
                                     _rowValues(17) = ListSamples.FormatNumberValue(.Margin, _analysis.ProbFormat)
                                 End With
 
-                                AutoReportModule.AppendValues(_rowValues(11), 0, _rowValues(12), _analysis.ColumnFormat, _rowValues(13), _analysis.ColumnFormat, _rowValues(14), _analysis.ColumnFormat, _rowValues(15), _analysis.ColumnFormat, _rowValues(16), _analysis.ColumnFormat, _rowValues(17), _analysis.ColumnFormat, _rowValues(10), 0, _rowValues(9), 0, _writerState, "", 0)
+                                AutoReportModule.AppendValues(_rowValues(11), 0, _rowValues(12), _analysis.Rows, _rowValues(13), _analysis.Rows, _rowValues(14), _analysis.Rows, _rowValues(15), _analysis.Rows, _rowValues(16), _analysis.Rows, _rowValues(17), _analysis.Rows, _rowValues(10), 0, _rowValues(9), 0, _writerState, "", 0)
 
                                 ' Only the single-group Mode 0 layout writes this extra cell after
                                 ' the total rows.
@@ -262,11 +262,11 @@ Namespace Reporting
                                 ' printed. Individual term rows are left out, but their Index = 1
                                 ' second line below still prints.
                                 If (Mode = 0 Or idx > _analysis.Delay) Then
-                                    AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), _analysis.ColumnFormat, _rowValues(3), _analysis.ColumnFormat, _rowValues(4), _analysis.ColumnFormat, _rowValues(5), _analysis.ColumnFormat, _rowValues(6), _analysis.ColumnFormat, _rowValues(7), _analysis.ColumnFormat, _rowValues(8), _analysis.ColumnFormat, _rowValues(9), _analysis.ColumnFormat, _writerState, "", 0)
+                                    AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), _analysis.Rows, _rowValues(3), _analysis.Rows, _rowValues(4), _analysis.Rows, _rowValues(5), _analysis.Rows, _rowValues(6), _analysis.Rows, _rowValues(7), _analysis.Rows, _rowValues(8), _analysis.Rows, _rowValues(9), _analysis.Rows, _writerState, "", 0)
                                 End If
 
                                 If (.Index = 1) Then
-                                    AutoReportModule.AppendValues(_rowValues(11), 0, _rowValues(12), _analysis.ColumnFormat, _rowValues(13), _analysis.ColumnFormat, _rowValues(14), _analysis.ColumnFormat, _rowValues(15), _analysis.ColumnFormat, _rowValues(16), _analysis.ColumnFormat, _rowValues(17), _analysis.ColumnFormat, _rowValues(18), _analysis.ColumnFormat, _rowValues(19), _analysis.ColumnFormat, _writerState, "", 0)
+                                    AutoReportModule.AppendValues(_rowValues(11), 0, _rowValues(12), _analysis.Rows, _rowValues(13), _analysis.Rows, _rowValues(14), _analysis.Rows, _rowValues(15), _analysis.Rows, _rowValues(16), _analysis.Rows, _rowValues(17), _analysis.Rows, _rowValues(18), _analysis.Rows, _rowValues(19), _analysis.Rows, _writerState, "", 0)
 
                                     ' In Mode 0 each Index = 1 block is followed by a row break.
                                     If (Mode = 0) Then AutoReportModule.AppendRow(_writerState)

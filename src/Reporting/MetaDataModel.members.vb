@@ -12,7 +12,6 @@ Partial Module MetaDataModel
         Public CountFormat As String
         Public LabelFormat As String
         Public GroupFactorIndex As Integer
-        Public ColumnFormat As String
         Public GroupNames() As String
         Public TotalRows As Integer
         Public SkippedCount As Integer
