@@ -37,7 +37,6 @@ Partial Module MetaDataModel
 
     Partial Structure BeamEndData
         Public Weight As Double
-        Public Probability As Double
     End Structure
 
     Partial Structure Vector3D
