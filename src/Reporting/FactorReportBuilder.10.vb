@@ -20,22 +20,22 @@ Namespace Reporting
             Dim HB, h, ca, ZA, LS2, LS4, FN, LS1, LS, Z3a3, HB1, Z3a2, Z3a4, Z3a5, Z3a6 As String
             Dim SS, ppb, SS2, pvb As Double
             With Me
-                For _rowIndex = 1 To _analysis.GroupCount
+                For _rowIndex = 1 To _analysis.Decimals
                     _headerWritten2 = 0
                     kx8 = 0
                     kx9 = 0
 
                     ' ki needs one slot more than the group has matching terms, because slot 1 is
-                    ' taken by the group's own row. A group with more than TotalRow - 1 matching
+                    ' taken by the group's own row. A group with more than Mode - 1 matching
                     ' terms would overflow it.
-                    ki = New Integer(_analysis.TotalRow) {}
-                    ' The first entry is the group's own summary cell, TermCount + group number.
+                    ki = New Integer(_analysis.Mode) {}
+                    ' The first entry is the group's own summary cell, Delay + group number.
                     ' It therefore prints before that group's terms. For example, with 5 terms,
                     ' group 2 starts at cell 7.
-                    ki(1) = _analysis.TermCount + _rowIndex
+                    ki(1) = _analysis.Delay + _rowIndex
                     ki2 = 1
 
-                    For i = 1 To _analysis.TermCount
+                    For i = 1 To _analysis.Delay
                         If (_rowIndex = _cells(i).Revision) Then
                             ki2 = ki2 + 1
                             ki(ki2) = i
@@ -61,7 +61,7 @@ Namespace Reporting
 
                             ' A format value other than 0 or 1 leaves the label empty rather than
                             ' failing.
-                            Select Case _analysis.ChartFormat
+                            Select Case _analysis.BeamCount
                                 Case 0
                                     h = StringTable.ReadString(1226243)
                                 Case 1
@@ -70,7 +70,7 @@ Namespace Reporting
 
                             AutoReportModule.AppendFormattedNumber(StringTable.ReadString(822198), 0, h, 0, _writerState, 1)
 
-                            Select Case _analysis.DepVarFormat
+                            Select Case _analysis.Dimension
                                 Case 0
                                     AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1225165), 0, StringTable.ReadString(1224900), 0, _writerState, 3)
                                 Case 1
@@ -79,7 +79,7 @@ Namespace Reporting
 
                             ca = ""
 
-                            Select Case _analysis.OrderColumnFormat
+                            Select Case _analysis.Group
                                 Case 0
                                     ca = StringTable.ReadString(1225451)
                                 Case 1
@@ -89,22 +89,22 @@ Namespace Reporting
                             AutoReportModule.AppendFormattedNumber(StringTable.ReadString(820188), 0, ca, 0, _writerState, 1)
 
                             ' Mode 1 uses a fixed footer label. Otherwise the selected factor's
-                            ' display name is used when FactorIndex > 0, or a default label when
+                            ' display name is used when Sections > 0, or a default label when
                             ' it is not.
                             If (Mode = 1) Then
                                 _footerText = StringTable.ReadString(583595)
-                            ElseIf (_analysis.FactorIndex > 0) Then
-                                ._footerText = ProcDataHelpers.GetVarDisplayName(_analysis.FactorTypes(_analysis.FactorIndex), _analysis.LabelFormat, 0)
+                            ElseIf (_analysis.Sections > 0) Then
+                                ._footerText = ProcDataHelpers.GetVarDisplayName(_analysis.Factors(_analysis.Sections), _analysis.Exponent, 0)
                             Else
                                 _footerText = StringTable.ReadString(525881)
                             End If
 
                             ' With a single group there is no group factor to name, so the header
                             ' stays empty.
-                            If (_analysis.GroupCount <= 1) Then
+                            If (_analysis.Decimals <= 1) Then
                                 _header = ""
                             Else
-                                ._header = StringTable.ReadString(424612) & ProcDataHelpers.GetVarDisplayName(_analysis.FactorTypes(_analysis.GroupFactorIndex), _analysis.LabelFormat, 0) & StringTable.ReadString(279562)
+                                ._header = StringTable.ReadString(424612) & ProcDataHelpers.GetVarDisplayName(_analysis.Factors(_analysis.Periods), _analysis.Exponent, 0) & StringTable.ReadString(279562)
                             End If
 
                             HB = StringTable.ReadString(50523)
@@ -114,7 +114,7 @@ Namespace Reporting
 
                             LS4 = StringTable.ReadString(85551)
                             LS = StringTable.ReadString(85614)
-                            ZA = StringTable.ReadString(982811) & _analysis.XColumns & StringTable.ReadString(1226301)
+                            ZA = StringTable.ReadString(982811) & _analysis.ProjectName & StringTable.ReadString(1226301)
 
                             HB1 = StringTable.ReadString(1219047)
                             Z3a2 = StringTable.ReadString(582292)
@@ -132,15 +132,15 @@ Namespace Reporting
                         If (P = 0) Then
                             P = 1
 
-                            With _cells(_analysis.TotalRow)
+                            With _cells(_analysis.Mode)
                                 ' In Mode 1 a heading goes above the total only when there are
                                 ' several groups. In Mode 0 one of two headings is always written,
                                 ' depending on whether there is a single group.
-                                If (Mode = 1 And _analysis.GroupCount > 1) Then
+                                If (Mode = 1 And _analysis.Decimals > 1) Then
                                     AutoReportModule.WriteCell(StringTable.ReadString(1217920), 0, _writerState, 1, True, True, "", StringTable.ReadString(50523), 0)
                                 End If
                                 If (Mode = 0) Then
-                                    If (_analysis.GroupCount = 1) Then
+                                    If (_analysis.Decimals = 1) Then
                                         AutoReportModule.WriteCell(StringTable.ReadString(622431), 0, _writerState, 1, True, True, "", StringTable.ReadString(50523), 0)
                                     Else
                                         AutoReportModule.WriteCell(StringTable.ReadString(1217920), 0, _writerState, 1, True, True, "", StringTable.ReadString(50523), 0)
@@ -171,7 +171,7 @@ Namespace Reporting
                                 ' The total row's count column always shows 100.
                                 _rowValues(9) = ListSamples.FormatNumberValue(100, _analysis.CountFormat)
 
-                                AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), _analysis.ColumnFormat, _rowValues(3), _analysis.ColumnFormat, _rowValues(4), _analysis.ColumnFormat, _rowValues(5), _analysis.ColumnFormat, _rowValues(6), _analysis.ColumnFormat, _rowValues(7), _analysis.ColumnFormat, _rowValues(9), 0, _rowValues(10), 0, _writerState, "", 0)
+                                AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), _analysis.Rows, _rowValues(3), _analysis.Rows, _rowValues(4), _analysis.Rows, _rowValues(5), _analysis.Rows, _rowValues(6), _analysis.Rows, _rowValues(7), _analysis.Rows, _rowValues(9), 0, _rowValues(10), 0, _writerState, "", 0)
 
                                 _rowValues(11) = StringTable.ReadString(582292)
 
@@ -184,11 +184,11 @@ Namespace Reporting
                                     _rowValues(17) = ListSamples.FormatNumberValue(.Margin, _analysis.ProbFormat)
                                 End With
 
-                                AutoReportModule.AppendValues(_rowValues(11), 0, _rowValues(12), _analysis.ColumnFormat, _rowValues(13), _analysis.ColumnFormat, _rowValues(14), _analysis.ColumnFormat, _rowValues(15), _analysis.ColumnFormat, _rowValues(16), _analysis.ColumnFormat, _rowValues(17), _analysis.ColumnFormat, _rowValues(10), 0, _rowValues(9), 0, _writerState, "", 0)
+                                AutoReportModule.AppendValues(_rowValues(11), 0, _rowValues(12), _analysis.Rows, _rowValues(13), _analysis.Rows, _rowValues(14), _analysis.Rows, _rowValues(15), _analysis.Rows, _rowValues(16), _analysis.Rows, _rowValues(17), _analysis.Rows, _rowValues(10), 0, _rowValues(9), 0, _writerState, "", 0)
 
                                 ' Only the single-group Mode 0 layout writes this extra cell after
                                 ' the total rows.
-                                If (_analysis.GroupCount = 1 AndAlso Mode = 0) Then
+                                If (_analysis.Decimals = 1 AndAlso Mode = 0) Then
                                     AutoReportModule.WriteCell(StringTable.ReadString(1225594), 0, _writerState, 1, True, True, "", StringTable.ReadString(50523), 0)
                                 End If
                             End With
@@ -206,9 +206,9 @@ Namespace Reporting
                             If (_rowIndex = .Revision) Then
                                 ' The group subheading appears only when there is more than one
                                 ' group. _headerWritten2 limits it to once per group.
-                                If (_headerWritten2 = 0 And _analysis.GroupCount > 1) Then
+                                If (_headerWritten2 = 0 And _analysis.Decimals > 1) Then
                                     _headerWritten2 = 1
-                                    AutoReportModule.WriteCell(StringTable.ReadString(424612) & _analysis.GroupNames(_rowIndex) & StringTable.ReadString(279562), 0, _writerState, 1, True, True, "", StringTable.ReadString(50523), 0)
+                                    AutoReportModule.WriteCell(StringTable.ReadString(424612) & _analysis.Aliases(_rowIndex) & StringTable.ReadString(279562), 0, _writerState, 1, True, True, "", StringTable.ReadString(50523), 0)
                                 End If
                                 _rowValues(1) = .Description
                                 _rowValues(2) = ListSamples.FormatNumberValue(.Restraints(1).Value, _analysis.ValueFormat)
@@ -258,15 +258,15 @@ Namespace Reporting
 
                                 End If
 
-                                ' In Mode 1 only cells past TermCount (the group rows) are
+                                ' In Mode 1 only cells past Delay (the group rows) are
                                 ' printed. Individual term rows are left out, but their Index = 1
                                 ' second line below still prints.
-                                If (Mode = 0 Or idx > _analysis.TermCount) Then
-                                    AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), _analysis.ColumnFormat, _rowValues(3), _analysis.ColumnFormat, _rowValues(4), _analysis.ColumnFormat, _rowValues(5), _analysis.ColumnFormat, _rowValues(6), _analysis.ColumnFormat, _rowValues(7), _analysis.ColumnFormat, _rowValues(8), _analysis.ColumnFormat, _rowValues(9), _analysis.ColumnFormat, _writerState, "", 0)
+                                If (Mode = 0 Or idx > _analysis.Delay) Then
+                                    AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), _analysis.Rows, _rowValues(3), _analysis.Rows, _rowValues(4), _analysis.Rows, _rowValues(5), _analysis.Rows, _rowValues(6), _analysis.Rows, _rowValues(7), _analysis.Rows, _rowValues(8), _analysis.Rows, _rowValues(9), _analysis.Rows, _writerState, "", 0)
                                 End If
 
                                 If (.Index = 1) Then
-                                    AutoReportModule.AppendValues(_rowValues(11), 0, _rowValues(12), _analysis.ColumnFormat, _rowValues(13), _analysis.ColumnFormat, _rowValues(14), _analysis.ColumnFormat, _rowValues(15), _analysis.ColumnFormat, _rowValues(16), _analysis.ColumnFormat, _rowValues(17), _analysis.ColumnFormat, _rowValues(18), _analysis.ColumnFormat, _rowValues(19), _analysis.ColumnFormat, _writerState, "", 0)
+                                    AutoReportModule.AppendValues(_rowValues(11), 0, _rowValues(12), _analysis.Rows, _rowValues(13), _analysis.Rows, _rowValues(14), _analysis.Rows, _rowValues(15), _analysis.Rows, _rowValues(16), _analysis.Rows, _rowValues(17), _analysis.Rows, _rowValues(18), _analysis.Rows, _rowValues(19), _analysis.Rows, _writerState, "", 0)
 
                                     ' In Mode 0 each Index = 1 block is followed by a row break.
                                     If (Mode = 0) Then AutoReportModule.AppendRow(_writerState)
@@ -277,7 +277,7 @@ Namespace Reporting
 
                 Next
             End With
-            ' Layout is applied once, after all groups. This happens even when GroupCount is 0 and
+            ' Layout is applied once, after all groups. This happens even when Decimals is 0 and
             ' no rows were written.
             AutoReportModule.ApplyKeepTogetherLayout(_writerState, MatrixPrintHelpers.Defaults.Center, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
 
