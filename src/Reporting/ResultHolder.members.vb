@@ -9,20 +9,15 @@ Partial Module ResultHolder
         Public ChartEnabled As Double
         Public Exponents() As Double
         Public Specify As Double
-        Public ConfidenceInterval As Double
         Public StdInterface As Double
-        Public GroupCount As Integer
         Public GroupNames() As String
         Public SortOrder() As Integer
         Public GroupCounts() As Integer
-        Public TestMethod As Integer
         Public ValuePrecision As Double
         Public ReportStyle As Integer
         Public NameStyle As String
         Public TestType As Integer
-        Public ProcedureType As Integer
         Public NumContrasts As Integer
-        Public CurrentContrast As Double
         Public ContrastValue As Double
         Public NumGroups As Integer
         Public MeanSquareError As Double
@@ -31,7 +26,6 @@ Partial Module ResultHolder
         Public LowerLimit As Double
         Public UpperLimit As Double
         Public TestValue As Double
-        Public ProbLevel As Integer
         Public ColumnWidth As Double
         Public RowFormat As String
         Public ControlText As String
@@ -39,21 +33,11 @@ Partial Module ResultHolder
         Public SizeText As String
         Public ControlName As String
         Public LevelCount As Integer
-        Public MeanSquare As Double
         Public Mode As Integer
         Public Status As Integer
         Public HarmonicN As Double
         Public NonEmptyCount As Integer
-        Public GroupSizes() As Double
         Public StdError As Double
-        Public Descrip As Double
-        Public LevelText As String
-        Public ToVar As Double
-        Public ToTitle As String
-        Public TsTitle As String
-        Public NT As Integer
-        Public SD As Double
-        Public TS As Double
         Public Prob As Double
         Public n_Double_Headers As String
         Public TitleGrid(,) As String
@@ -140,17 +124,8 @@ Partial Module ResultHolder
         Public DoubleAlphaLabel As String
         Public ZAlpha As Double
         Public Count As Integer
-        Public StandardError As Double
-        Public DegreesOfFreedom As Double
-        Public CriticalRanges() As Double
-        Public CriticalValue As Double
-        Public OneSidedCriticalValues() As Double
-        Public TwoSidedCriticalValues() As Double
         Public CurrentGroup As Double
-        Public IntervalCriticalValues() As Double
         Public ColumnFormat As String
-        Public BoundCriticalValues() As Double
-        Public RangeCriticalValue As Double
         Public TestStatistics(,) As Double
         Public Probabilities(,) As Double
         Public ContrastSpecs() As Double
@@ -159,12 +134,7 @@ Partial Module ResultHolder
         Public RangeValues() As Double
         Public ExactCriticalValues() As Double
         Public ExactRangeValues() As Double
-        Public ControlGroup As Double
-        Public TestStats() As Double
-        Public TestStat As Double
         Public Txi As Double
-        Public Titles() As String
-        Public Tyi As Double
         Public CalcEnabled As Double
         Public RunLabel As String
         Public ExtraCheckEnabled As Double

@@ -14,7 +14,7 @@ Partial Module StatTestReporter
             ' ConfidenceInterval values with no Case here, such as 0, 18, 19 or anything above 26,
             ' write no method lines and raise no error. Every listed case writes string 17883 as
             ' its first definition line, apart from case 23, which puts a blank line before it.
-            Select Case Design.ConfidenceInterval
+            Select Case Design.TestType
                 Case 1
                     AutoReportModule.AddDefinitionParts(StringTable.ReadString(17883), 0, Q, 0)
                     AutoReportModule.AddDefinitionParts(StringTable.ReadString(1251827), 0, Q, 0)

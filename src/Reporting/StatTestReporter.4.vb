@@ -11,7 +11,7 @@ Namespace Reporting
 			_NA = 0
 			' Rows follow SortOrder, so i and j are rank positions rather than group indices; the
 			' rank distance drives the range-test step size.
-			For i = 1 To results.GroupCount
+			For i = 1 To results.NumGroups
 				' The test result is written once, above the first group row, and not at all when
 				' there are no groups.
 				If _NA = 0 Then Call WriteTestResult(results, report)
@@ -22,23 +22,23 @@ Namespace Reporting
 				_cells(3) = ListSamples.FormatNumberValue(results.Statistics(results.SortOrder(i)), results.Format.Mean)
 				_cells(4) = ""
 				_wrapped = 0
-				For j = 1 To results.GroupCount
+				For j = 1 To results.NumGroups
 					If i <> j Then
-						Select Case results.TestMethod
+						Select Case results.TestType
 							Case 1
 								' Number of means spanned between the two ranks, e.g. ranks 2 and
 								' 5 give 4.
 								_df = System.Math.Abs(i - j) + 1
-								If results.StandardError > 0 Then
-									_D = System.Math.Abs((results.Statistics(results.SortOrder(i)) - results.Statistics(results.SortOrder(j))) / results.StandardError)
+								If results.StdError > 0 Then
+									_D = System.Math.Abs((results.Statistics(results.SortOrder(i)) - results.Statistics(results.SortOrder(j))) / results.StdError)
 									' Each p-value is computed only for i < j and reused for the
 									' mirrored pair, so both rows agree.
 									If i < j Then
-										_Z = DistributionFunctions.SolveForParameter(_D, _df, results.DegreesOfFreedom)
-										If results.TestMethod = 2 Then _Z = 1.0# - System.Math.Pow(1.0# - _Z, 1.0# / (_df - 1.0#))
-										results.PValues(i, j) = _Z
+										_Z = DistributionFunctions.SolveForParameter(_D, _df, results.ErrorDf)
+										If results.TestType = 2 Then _Z = 1.0# - System.Math.Pow(1.0# - _Z, 1.0# / (_df - 1.0#))
+										results.CriticalMatrix(i, j) = _Z
 									Else
-										_Z = results.PValues(j, i)
+										_Z = results.CriticalMatrix(j, i)
 									End If
 									If _Z < results.Alpha Then _eq = 1 Else _eq = 0
 								Else
@@ -47,9 +47,9 @@ Namespace Reporting
 								End If
 							Case 2
 								_df = System.Math.Abs(i - j) + 1
-								If results.StandardError > 0 Then
-									_D = System.Math.Abs((results.Statistics(results.SortOrder(i)) - results.Statistics(results.SortOrder(j))) / results.StandardError)
-									If _D > results.CriticalRanges(_df) Then _eq = 1 Else _eq = 0
+								If results.StdError > 0 Then
+									_D = System.Math.Abs((results.Statistics(results.SortOrder(i)) - results.Statistics(results.SortOrder(j))) / results.StdError)
+									If _D > results.RangeValues(_df) Then _eq = 1 Else _eq = 0
 								Else
 									_D = 0
 									_eq = 0
@@ -60,7 +60,7 @@ Namespace Reporting
 								' gives about 2.12.
 								If (results.MeanSquareError > 0 And results.GroupCounts(results.SortOrder(i)) > 0 And results.GroupCounts(results.SortOrder(j)) > 0) Then
 									_D = System.Math.Abs((results.Statistics(results.SortOrder(i)) - results.Statistics(results.SortOrder(j))) / System.Math.Sqrt(results.MeanSquareError / 2.0# * (1.0# / results.GroupCounts(results.SortOrder(i)) + 1.0# / results.GroupCounts(results.SortOrder(j)))))
-									If _D > results.CriticalValue Then _eq = 1 Else _eq = 0
+									If _D > results.TestValue Then _eq = 1 Else _eq = 0
 								Else
 									_D = 0
 									_eq = 0
@@ -68,7 +68,7 @@ Namespace Reporting
 							Case 3, 5, 6, 7
 								If (results.MeanSquareError > 0 And results.GroupCounts(results.SortOrder(i)) > 0 And results.GroupCounts(results.SortOrder(j)) > 0) Then
 									_D = (results.Statistics(results.SortOrder(i)) - results.Statistics(results.SortOrder(j))) / System.Math.Sqrt(results.MeanSquareError * (1.0# / results.GroupCounts(results.SortOrder(i)) + 1.0# / results.GroupCounts(results.SortOrder(j))))
-									If System.Math.Abs(_D) > results.CriticalValue Then _eq = 1 Else _eq = 0
+									If System.Math.Abs(_D) > results.TestValue Then _eq = 1 Else _eq = 0
 								Else
 									_eq = 0
 									_D = 0
@@ -78,7 +78,7 @@ Namespace Reporting
 									' The sign is j minus i, so this case marks j only when it
 									' lies below i.
 									_D = (results.Statistics(results.SortOrder(j)) - results.Statistics(results.SortOrder(i))) / System.Math.Sqrt(results.MeanSquareError * (1.0# / results.GroupCounts(results.SortOrder(i)) + 1.0# / results.GroupCounts(results.SortOrder(j))))
-									If _D < -results.OneSidedCriticalValues(results.SortOrder(i)) Then _eq = 1 Else _eq = 0
+									If _D < -results.ExactCriticalValues(results.SortOrder(i)) Then _eq = 1 Else _eq = 0
 								Else
 									_eq = 0
 									_D = 0
@@ -86,7 +86,7 @@ Namespace Reporting
 							Case 21
 								If (results.MeanSquareError > 0 And results.GroupCounts(results.SortOrder(i)) > 0 And results.GroupCounts(results.SortOrder(j)) > 0) Then
 									_D = (results.Statistics(results.SortOrder(j)) - results.Statistics(results.SortOrder(i))) / System.Math.Sqrt(results.MeanSquareError * (1.0# / results.GroupCounts(results.SortOrder(i)) + 1.0# / results.GroupCounts(results.SortOrder(j))))
-									If System.Math.Abs(_D) > results.TwoSidedCriticalValues(results.SortOrder(i)) Then _eq = 1 Else _eq = 0
+									If System.Math.Abs(_D) > results.ExactRangeValues(results.SortOrder(i)) Then _eq = 1 Else _eq = 0
 								Else
 									_eq = 0
 									_D = 0
@@ -95,7 +95,7 @@ Namespace Reporting
 								If (results.MeanSquareError > 0 And results.GroupCounts(results.SortOrder(i)) > 0 And results.GroupCounts(results.SortOrder(j)) > 0) Then
 									' This case marks j only when it lies above i.
 									_D = (results.Statistics(results.SortOrder(j)) - results.Statistics(results.SortOrder(i))) / System.Math.Sqrt(results.MeanSquareError * (1.0# / results.GroupCounts(results.SortOrder(i)) + 1.0# / results.GroupCounts(results.SortOrder(j))))
-									If _D > results.OneSidedCriticalValues(results.SortOrder(i)) Then _eq = 1 Else _eq = 0
+									If _D > results.ExactCriticalValues(results.SortOrder(i)) Then _eq = 1 Else _eq = 0
 								Else
 									_eq = 0
 									_D = 0
@@ -132,7 +132,7 @@ Namespace Reporting
 
 
 			' Methods 8 to 19 use the wide block layout, and all others use the default one.
-			If results.TestMethod >= 8 And results.TestMethod < 20 Then
+			If results.TestType >= 8 And results.TestType < 20 Then
 				Call AutoReportModule.ApplyKeepTogetherLayout(report, MatrixPrintHelpers.Defaults.Center, True, "", "", AutoReportModule.BlockKind.Wide, ZENDEZO.Enums._Precision.[Double], 1, 0.25, 0.5, 1, 0.5, 0.5, 0.5, 0.5, 0.25, 0.25, 0.25, 0.5, 0.5)
 			Else
 				Call AutoReportModule.ApplyKeepTogetherLayout(report, MatrixPrintHelpers.Defaults.Center, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.[Double], 1, 0.25, 0.5, 1, 0.5, 0.5, 0.5, 0.5, 0.25, 0.25, 0.25, 0.5, 0.5)

@@ -3,8 +3,8 @@ Partial Module StatTestReporter
 
     Public Sub ReportMultipleComparisons(ByRef results As ResultHolder.ResultSet, ByRef report As Reporting2.HeType)
 
-        ' The critical values are filled first because cases 23 to 25 read IntervalCriticalValues,
-        ' BoundCriticalValues and RangeCriticalValue while building rows.
+        ' The critical values are filled first because cases 23 to 25 read ExactRangeValues,
+        ' ExactCriticalValues and TestValue while building rows.
         Call ComputeCriticalValues(results)
 
         Dim i As Integer
@@ -29,10 +29,10 @@ Partial Module StatTestReporter
 
             ' Each group i serves as the reference in turn. Print is reset for every i, so each
             ' reference group gets its own header and block.
-            For i = 1 To results.GroupCount
+            For i = 1 To results.NumGroups
                 results.CurrentGroup = i
                 Print = 0
-                For j = 1 To results.GroupCount
+                For j = 1 To results.NumGroups
                     k = j
                     If (i <> k) Then
                         If (Print = 0) Then
@@ -53,7 +53,7 @@ Partial Module StatTestReporter
                             ' 1/8)) = 1. With a critical value of 2.5 and a difference of 3, the
                             ' limits are 0.5 and 5.5.
                             SE_Mean_Diff = System.Math.Sqrt(results.MeanSquareError * (1 / results.GroupCounts(k) + 1 / results.GroupCounts(i)))
-                            Mean_Diff_Alpha = SE_Mean_Diff * System.Math.Abs(results.IntervalCriticalValues(i))
+                            Mean_Diff_Alpha = SE_Mean_Diff * System.Math.Abs(results.ExactRangeValues(i))
                             LowerLimit = Diff - Mean_Diff_Alpha
                             UpperLimit = Diff + Mean_Diff_Alpha
                             ' The mark is set only when the interval lies wholly on one side of
@@ -81,7 +81,7 @@ Partial Module StatTestReporter
                 Call AutoReportModule.SetColumnJustificationAt(7, MatrixPrintHelpers.Defaults.Left, report)
                 If (i = 1) Then
                     Call AutoReportModule.ApplyKeepTogetherLayout(report, MatrixPrintHelpers.Defaults.Center, True, "", "", AutoReportModule.BlockKind.First, ZENDEZO.Enums._Precision.[Double], 1.0!, 0.25!, 0.5!, 1, 0.5!, 0.5!, 0.5!, 0.5!, 0.25!, 0.25!, 0.25!, 0.5!, 0.5!)
-                ElseIf (i = results.GroupCount) Then
+                ElseIf (i = results.NumGroups) Then
                     Call AppendTestReference(results, report)
                     Call AutoReportModule.ApplyKeepTogetherLayout(report, MatrixPrintHelpers.Defaults.Center, True, "", "", AutoReportModule.BlockKind.Last, ZENDEZO.Enums._Precision.[Double], 1.0!, 0.25!, 0.5!, 1, 0.5!, 0.5!, 0.5!, 0.5!, 0.25!, 0.25!, 0.25!, 0.5!, 0.5!)
                 Else
@@ -96,16 +96,16 @@ Partial Module StatTestReporter
             Print = 0
             ' Sized GroupCount + 1 so that indices 1..GroupCount match the 1-based group
             ' numbering. Index 0 is unused.
-            ReDim MinDelta(results.GroupCount)
-            For i = 1 To results.GroupCount
+            ReDim MinDelta(results.NumGroups)
+            For i = 1 To results.NumGroups
                 ' Starts at +1.7E+308, so the first difference always lowers it.
                 MinDelta(i) = System.Math.Abs(-1.7E+308)
-                For j = 1 To results.GroupCount
+                For j = 1 To results.NumGroups
                     If (i <> j) Then
                         Diff = results.Statistics(i) - results.Statistics(j)
                         If (results.MeanSquareError > 0.0) Then
                             SE_Mean_Diff = System.Math.Sqrt(results.MeanSquareError * (1 / results.GroupCounts(j) + 1 / results.GroupCounts(i)))
-                            v2 = Diff + SE_Mean_Diff * System.Math.Abs(results.BoundCriticalValues(i))
+                            v2 = Diff + SE_Mean_Diff * System.Math.Abs(results.ExactCriticalValues(i))
                             If (v2 < MinDelta(i)) Then
                                 MinDelta(i) = v2
                             End If
@@ -123,7 +123,7 @@ Partial Module StatTestReporter
 
             ' This loop reads MinDelta(j) for other groups, so the first pass has to finish for
             ' every group before any row is written.
-            For i = 1 To results.GroupCount
+            For i = 1 To results.NumGroups
                 If (Print = 0) Then
                     Call WriteTestHeader(i, results, report)
                 End If
@@ -138,7 +138,7 @@ Partial Module StatTestReporter
                 row(1) = results.GroupNames(i)
                 row(2) = results.GroupCounts(i)
                 row(3) = ListSamples.FormatNumberValue(results.Statistics(i), results.Format.Mean)
-                For j = 1 To results.GroupCount
+                For j = 1 To results.NumGroups
                     If (i <> j) Then
                         Diff = results.Statistics(i) - results.Statistics(j)
                         If (Diff < LowerLimit) Then
@@ -147,7 +147,7 @@ Partial Module StatTestReporter
                         If (results.MeanSquareError > 0.0) Then
                             If (MinDelta(j) > 0.0) Then
                                 SE_Mean_Diff = System.Math.Sqrt(results.MeanSquareError * (1 / results.GroupCounts(j) + 1 / results.GroupCounts(i)))
-                                v1 = Diff - SE_Mean_Diff * System.Math.Abs(results.BoundCriticalValues(j))
+                                v1 = Diff - SE_Mean_Diff * System.Math.Abs(results.ExactCriticalValues(j))
                                 If (UpperLimit > v1) Then
                                     UpperLimit = v1
                                 End If
@@ -171,7 +171,7 @@ Partial Module StatTestReporter
                 row(4) = ListSamples.FormatNumberValue(LowerLimit, results.Format.Mean)
                 row(5) = ListSamples.FormatNumberValue(UpperLimit, results.Format.Mean)
                 row(6) = ListSamples.FormatNumberValue(MinDelta(i), results.Format.Mean)
-                row(7) = ListSamples.FormatNumberValue(System.Math.Abs(results.BoundCriticalValues(i)), results.Format.TS)
+                row(7) = ListSamples.FormatNumberValue(System.Math.Abs(results.ExactCriticalValues(i)), results.Format.TS)
                 Call AutoReportModule.AppendValues(row(1), 0, row(2), results.ColumnFormat, row(3), results.ColumnFormat, row(4), results.ColumnFormat, row(5), results.ColumnFormat, row(6), results.ColumnFormat, row(7), 0, report, "", results.RowFormat)
             Next i
 
@@ -183,8 +183,8 @@ Partial Module StatTestReporter
 
             Print = 0
 
-            For i = 1 To results.GroupCount
-                For j = 1 To results.GroupCount
+            For i = 1 To results.NumGroups
+                For j = 1 To results.NumGroups
                     k = j
                     If (Print = 0) Then
                         Call WriteTestHeader(i, results, report)
@@ -217,14 +217,14 @@ Partial Module StatTestReporter
                             SE_Mean_Diff = System.Math.Sqrt(results.MeanSquareError * (1 / results.GroupCounts(k) + 1 / results.GroupCounts(i)))
                             ' The studentized range critical value is divided by sqrt 2 to put it
                             ' on the same scale as the standard error of a difference.
-                            SE_Mean_Diff = SE_Mean_Diff * System.Math.Abs(results.RangeCriticalValue) / GlobalSettings.SqrtTwo
+                            SE_Mean_Diff = SE_Mean_Diff * System.Math.Abs(results.TestValue) / GlobalSettings.SqrtTwo
                             LowerLimit = Diff - SE_Mean_Diff
                             UpperLimit = Diff + SE_Mean_Diff
                             ' This is the range statistic |diff| / sqrt(MSE/2 * (1/n1 + 1/n2)),
                             ' which is sqrt 2 times the t ratio. With MSE 4, n 8 and 8, and a
                             ' difference of 3, it gives 3 / sqrt(0.5) ≈ 4.24.
                             TempValue = System.Math.Abs(Diff) / System.Math.Sqrt(results.MeanSquareError / 2 * (1 / results.GroupCounts(k) + 1 / results.GroupCounts(i)))
-                            Prob = DistributionFunctions.SolveForParameter(TempValue, results.GroupCount, results.ErrorDF)
+                            Prob = DistributionFunctions.SolveForParameter(TempValue, results.NumGroups, results.ErrorDF)
                             row(7) = ListSamples.FormatNumberValue(Prob, results.Format.Prob)
                         Else
                             ' When the sentinel limits are used, no probability is computed and
@@ -248,8 +248,8 @@ Partial Module StatTestReporter
 
             Print = 0
 
-            For i = 1 To results.GroupCount
-                For j = 1 To results.GroupCount
+            For i = 1 To results.NumGroups
+                For j = 1 To results.NumGroups
                     k = j
                     If (Print = 0) Then
                         Call WriteTestHeader(i, results, report)

@@ -24,7 +24,7 @@ Partial Module StatTestReporter
         Dim TValue As Double
 
         'Build the coefficients of the selected contrast set
-        Select Case OP.ProcedureType
+        Select Case OP.TestType
             Case 8
                 OP.NumContrasts = OP.NumGroups - 1
                 ReDim OP.Coefficients(OP.NumContrasts, OP.NumGroups)
@@ -134,7 +134,7 @@ Partial Module StatTestReporter
 
         'Write the report for each contrast
         For I = 1 To OP.NumContrasts
-            OP.CurrentContrast = I
+            OP.Txi = I
             OP.ContrastValue = 0.0
             SumSq = 0.0
             For J = 1 To OP.NumGroups
@@ -155,7 +155,7 @@ Partial Module StatTestReporter
             OP.TestValue = OP.ContrastValue / StdError
             OP.TestValue = Math.Abs(OP.TestValue)
             ' The probability is two-sided: twice the upper tail beyond |t|.
-            OP.ProbLevel = (1.0 - DistributionFunctions.StudentTCdf(OP.TestValue, OP.ErrorDf)) * 2.0
+            OP.Prob = (1.0 - DistributionFunctions.StudentTCdf(OP.TestValue, OP.ErrorDf)) * 2.0
 
             FirstRow = 0
             For J = 1 To OP.NumGroups
@@ -175,7 +175,7 @@ Partial Module StatTestReporter
             Next J
 
             AppendTestReference(OP, Rpt)
-            If OP.ProcedureType >= 8 And OP.ProcedureType < 20 Then
+            If OP.TestType >= 8 And OP.TestType < 20 Then
                 AutoReportModule.ApplyKeepTogetherLayout(Rpt, MatrixPrintHelpers.Defaults.Center, True, "", "", AutoReportModule.BlockKind.Alternate, _Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
             Else
                 AutoReportModule.ApplyKeepTogetherLayout(Rpt, MatrixPrintHelpers.Defaults.Center, True, "", "", AutoReportModule.BlockKind.Default2, _Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
@@ -198,7 +198,7 @@ Partial Module StatTestReporter
         Dim ISub As Integer
         Dim Xt() As Integer
 
-        Select Case OP.ProcedureType
+        Select Case OP.TestType
 
             Case 1
                 ReDim OP.CriticalMatrix(OP.NumGroups, OP.NumGroups)

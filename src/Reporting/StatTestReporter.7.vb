@@ -38,7 +38,7 @@ Namespace Reporting
 
                 Select Case .TestType
                     Case 23
-                        AutoReportModule.SetTableSubTitle(StringTable.ReadString(1263350) + .GroupNames(.ControlGroup), he)
+                        AutoReportModule.SetTableSubTitle(StringTable.ReadString(1263350) + .GroupNames(.CurrentGroup), he)
                 End Select
 
                 ' Type 26 gets no footer with alpha, control name, level count and mean square.
@@ -46,15 +46,15 @@ Namespace Reporting
                     text = StringTable.ReadString(917929) + ListSamples.FormatNumberValue(.Alpha, .Format.AlphaTitle) + Values.PrimaryText + StringTable.ReadString(50523)
                     text = text + StringTable.ReadString(1263389) + .ControlName + Values.PrimaryText + StringTable.ReadString(50523)
                     text = text + StringTable.ReadString(1263416) + CStr(.LevelCount) + Values.PrimaryText + StringTable.ReadString(50523)
-                    text = text + StringTable.ReadString(1263427) + ListSamples.FormatNumberValue(.MeanSquare, .Format.SD)
+                    text = text + StringTable.ReadString(1263427) + ListSamples.FormatNumberValue(.MeanSquareError, .Format.SD)
                     Select Case .TestType
                         Case 23
                             ' Type 23 shows the statistic stored for the control group. Type 25
                             ' shows the single TestStat, and type 24 adds none.
-                            text = text + Values.PrimaryText + StringTable.ReadString(1263440) + ListSamples.FormatNumberValue(.TestStats(.ControlGroup), .Format.TS)
+                            text = text + Values.PrimaryText + StringTable.ReadString(1263440) + ListSamples.FormatNumberValue(.ExactRangeValues(.CurrentGroup), .Format.TS)
                         Case 24
                         Case 25
-                            text = text + Values.PrimaryText + StringTable.ReadString(1263440) + ListSamples.FormatNumberValue(.TestStat, .Format.TS)
+                            text = text + Values.PrimaryText + StringTable.ReadString(1263440) + ListSamples.FormatNumberValue(.TestValue, .Format.TS)
                         Case 26
                     End Select
                     AutoReportModule.AddFooterText(text, 0, he, 0)
@@ -103,23 +103,23 @@ Namespace Reporting
         Public Sub ComputeStatistics(ByRef state As ResultHolder.ResultSet, ByRef he As Reporting2.HeType)
             ' At least two groups and two levels are needed. Otherwise nothing is computed and no
             ' comparison report starts.
-            If (state.GroupCount <= 1 Or state.LevelCount <= 1) Then Exit Sub
+            If (state.NumGroups <= 1 Or state.LevelCount <= 1) Then Exit Sub
             ' Indices run from 1 to GroupCount and slot 0 stays unused. The order starts as the
             ' identity.
-            ReDim state.SortOrder(state.GroupCount)
-            For index As Integer = 1 To state.GroupCount
+            ReDim state.SortOrder(state.NumGroups)
+            For index As Integer = 1 To state.NumGroups
                 state.SortOrder(index) = index
             Next
 
             '            Compute Average Sample Size
             state.HarmonicN = 0
             state.NonEmptyCount = 0
-            For index As Integer = 1 To state.GroupCount
+            For index As Integer = 1 To state.NumGroups
                 ' Empty groups are skipped, so they add nothing to the count and never cause a
                 ' division by a zero size.
-                If state.GroupSizes(index) > 0 Then
+                If state.GroupCounts(index) > 0 Then
                     state.NonEmptyCount = state.NonEmptyCount + 1
-                    state.HarmonicN = state.HarmonicN + 1.0 / state.GroupSizes(index)
+                    state.HarmonicN = state.HarmonicN + 1.0 / state.GroupCounts(index)
                 End If
 
             Next
@@ -129,13 +129,13 @@ Namespace Reporting
 
             state.StdError = 0
 
-            If state.MeanSquare > 0.0 Then
+            If state.MeanSquareError > 0.0 Then
                 ' When HarmonicN is not positive, for example when every group is empty, StdError
                 ' stays 0.
                 If state.HarmonicN > 0.0 Then
                     ' StdError is the square root of MeanSquare / HarmonicN. MeanSquare 24 with
                     ' HarmonicN 6 gives sqrt(4) = 2.
-                    state.StdError = state.MeanSquare / state.HarmonicN
+                    state.StdError = state.MeanSquareError / state.HarmonicN
                     If state.StdError > 0.0 Then state.StdError = Math.Sqrt(state.StdError)
                 End If
             End If
