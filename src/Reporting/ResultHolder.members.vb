@@ -13,8 +13,6 @@ Partial Module ResultHolder
         Public GroupNames() As String
         Public SortOrder() As Integer
         Public GroupCounts() As Integer
-        Public ValuePrecision As Double
-        Public ReportStyle As Integer
         Public NameStyle As String
         Public TestType As Integer
         Public NumContrasts As Integer
@@ -26,8 +24,7 @@ Partial Module ResultHolder
         Public LowerLimit As Double
         Public UpperLimit As Double
         Public TestValue As Double
-        Public ColumnWidth As Double
-        Public RowFormat As String
+        Public RowFormat As Integer
         Public ControlText As String
         Public RatioText As String
         Public SizeText As String
@@ -39,7 +36,7 @@ Partial Module ResultHolder
         Public NonEmptyCount As Integer
         Public StdError As Double
         Public Prob As Double
-        Public n_Double_Headers As String
+        Public n_Double_Headers As Integer
         Public TitleGrid(,) As String
         Public Research() As Double
         Public Rpt() As Double
@@ -125,7 +122,7 @@ Partial Module ResultHolder
         Public ZAlpha As Double
         Public Count As Integer
         Public CurrentGroup As Double
-        Public ColumnFormat As String
+        Public ColumnFormat As Integer
         Public TestStatistics(,) As Double
         Public Probabilities(,) As Double
         Public ContrastSpecs() As Double

@@ -106,7 +106,7 @@ Namespace Reporting
 								' Lists longer than 40 characters are flushed as a row, and the
 								' remaining names continue on a new row.
 								If Len(_cells(4)) + Len(results.GroupNames(results.SortOrder(j))) > 40 Then
-									Call AutoReportModule.AppendValues(_cells(1), 0, _cells(2), results.ValuePrecision, _cells(3), results.ValuePrecision, _cells(4), 0, report, "", results.ReportStyle)
+									Call AutoReportModule.AppendValues(_cells(1), 0, _cells(2), results.ColumnFormat, _cells(3), results.ColumnFormat, _cells(4), 0, report, "", results.RowFormat)
 									_wrapped = 1
 									' Continuation rows leave the name, count and mean cells
 									' empty, and they start without a separator.
@@ -125,7 +125,7 @@ Namespace Reporting
 				Next j
 				' A group with no significant partners still gets one row, with an empty list.
 				If _wrapped = 0 Or (_wrapped = 1 And Len(_cells(4)) > 0) Then
-					Call AutoReportModule.AppendValues(_cells(1), 0, _cells(2), results.ValuePrecision, _cells(3), results.ValuePrecision, _cells(4), 0, report, "", results.ReportStyle)
+					Call AutoReportModule.AppendValues(_cells(1), 0, _cells(2), results.ColumnFormat, _cells(3), results.ColumnFormat, _cells(4), 0, report, "", results.RowFormat)
 				End If
 			Next
 			Call AppendTestReference(results, report)

@@ -171,7 +171,7 @@ Partial Module StatTestReporter
                 RowItems(2) = ListSamples.FormatNumberValue(OP.Coefficients(I, J), OP.Format.Mean)
                 RowItems(3) = OP.GroupCounts(J)
                 RowItems(4) = ListSamples.FormatNumberValue(OP.Statistics(J), OP.Format.Mean)
-                AutoReportModule.AppendValues(RowItems(1), 0, RowItems(2), OP.ColumnWidth, RowItems(3), OP.ColumnWidth, RowItems(4), OP.ColumnWidth, Rpt, "", OP.RowFormat)
+                AutoReportModule.AppendValues(RowItems(1), 0, RowItems(2), OP.ColumnFormat, RowItems(3), OP.ColumnFormat, RowItems(4), OP.ColumnFormat, Rpt, "", OP.RowFormat)
             Next J
 
             AppendTestReference(OP, Rpt)

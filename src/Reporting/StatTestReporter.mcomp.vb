@@ -10,7 +10,7 @@ Partial Module StatTestReporter
     ''' AnalysisEngine) and ChartEnabled (read by ChartCalculator) are 1 when any comparison box
     ''' is checked. Alpha is the comparisons' significance level, Specify switches on the method
     ''' notes that AppendTestReference writes, and the print mode is the column precision that
-    ''' the three report writers read as ValuePrecision, ColumnFormat and ColumnWidth.
+    ''' the three report writers read as ColumnFormat.
     ''' factorCount (10 and 7, the factors each panel holds) and optionsToggleSlot are not read.
     ''' </summary>
     Public Sub LoadParametersFromPanel(ByVal testSlotA As Integer, ByVal testSlotB As Integer, ByVal alphaSlot As Integer, _
@@ -36,9 +36,7 @@ Partial Module StatTestReporter
         If alphaSlot > 0 Then results.Alpha = SpecialFunctions.ToDouble2(panelObjects(alphaSlot).V(0))
         If notesSlot > 0 Then results.Specify = panelObjects(notesSlot).V(0)
         results.Format = numberFormat
-        results.ValuePrecision = printMode
         results.ColumnFormat = printMode
-        results.ColumnWidth = printMode
         results.IsEnabled = isEnabled
     End Sub
 
