@@ -121,7 +121,7 @@ Partial Module ResultHolder
         Public DoubleAlphaLabel As String
         Public ZAlpha As Double
         Public Count As Integer
-        Public CurrentGroup As Double
+        Public CurrentGroup As Integer
         Public ColumnFormat As Integer
         Public TestStatistics(,) As Double
         Public Probabilities(,) As Double
@@ -131,7 +131,7 @@ Partial Module ResultHolder
         Public RangeValues() As Double
         Public ExactCriticalValues() As Double
         Public ExactRangeValues() As Double
-        Public Txi As Double
+        Public Txi As Integer
         Public CalcEnabled As Double
         Public RunLabel As String
         Public ExtraCheckEnabled As Double
