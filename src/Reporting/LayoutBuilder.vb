@@ -11,8 +11,8 @@ Module LayoutBuilder
     ''' <summary>
     ''' p11 selects the dialog (11 to 20). p2 receives the title, pcount the highest slot index, and
     ''' p4 the command strings by slot. gb is advanced as each control is built, so call order is
-    ''' layout order. For any other p11 nothing is assigned, and the caller keeps the values it
-    ''' passed in.
+    ''' layout order. Any other p11 is handed on to the other panel layout builders; for an id
+    ''' none of them holds nothing is assigned, and the caller keeps the values it passed in.
     ''' </summary>
     Public Sub BuildLayout(ByRef p11 As Integer, ByRef p2 As String, ByRef pcount As Integer, ByRef p4() As String, ByRef gb As PanelLoader.LayoutState)
 
@@ -1332,6 +1332,50 @@ Module LayoutBuilder
 
 
             Case Else
+                ' The other panels stand in layout builders of their own, each filling ids that no other
+                ' builder fills (an empty Case, as 120 in BuildEarlyLayout and 162 in PageLayouts3.BuildPage,
+                ' leaves the id to the builder that fills it), and each leaves its arguments as they are
+                ' for an id it does not hold.
+                ScreenLayouts.BuildScreen(p11, p2, pcount, p4, gb)
+                ControlLayoutBuilder.BuildDialogPage(p11, p2, pcount, p4, gb)
+                ScreenLayouts3.BuildScreenLayout(p11, p2, pcount, p4, gb)
+                PageLayouts2.BuildPageLayout(p11, p2, pcount, p4, gb)
+                DialogLayouts4.BuildLayout(p11, p2, pcount, p4, gb)
+                PageLayouts4.FillPageLayout(p11, p2, pcount, p4, gb)
+                PlotButtonLayout.ConfigureDialogStep(p11, p2, pcount, p4, gb)
+                DialogLayouts3.FillLayout(p11, p2, pcount, p4, gb)
+                DialogBuilder2.FillDialog(p11, p2, pcount, p4, gb)
+                PageLayoutBuilder.LoadPageLayout(p11, p2, pcount, p4, gb)
+                PrimaryLayoutBuilder.BuildEarlyLayout(p11, p2, pcount, p4, gb)
+                SecondaryLayoutBuilder.BuildLateLayout(p11, p2, pcount, p4, gb)
+                PageOneFactory.ConfigureFormPageOne(p11, p2, pcount, p4, gb)
+                PageTwoFactory.ConfigureFormPageTwo(p11, p2, pcount, p4, gb)
+                ControlLayoutBuilder2.BuildLayout(p11, p2, pcount, p4, gb)
+                PageLayouts3.BuildPage(p11, p2, pcount, p4, gb)
+                DialogBuilder.BuildDialogControls(p11, p2, pcount, p4, gb)
+                ScreenLayouts2.BuildScreen(p11, p2, pcount, p4, gb)
+                FormLayouts.BuildFormControls(p11, p2, pcount, p4, gb)
+                ScreenModule.BuildScreenLayout(p11, p2, pcount, p4, gb)
+                FormLayoutBuilder.BuildFormLayout(p11, p2, pcount, p4, gb)
+                ScreenBuilder.BuildControlLayout(p11, p2, pcount, p4, gb)
+                FormControlFactory.BuildFormControls(p11, p2, pcount, p4, gb)
+                FormLayouts3.BuildPageControls(p11, p2, pcount, p4, gb)
+                PageBuilder.BuildPage(p11, p2, pcount, p4, gb)
+                DialogLayouts2.FillControls(p11, p2, pcount, p4, gb)
+                PageBuilder2.BuildPage(p11, p2, pcount, p4, gb)
+                DialogPages.FillDialogPage(p11, p2, pcount, p4, gb)
+                PageLayouts.BuildPageLayout(p11, p2, pcount, p4, gb)
+                ScreenBuilder2.BuildScreen(p11, p2, pcount, p4, gb)
+                ProbPlotLayout.DispatchProbPlotSubType(p11, p2, pcount, p4, gb)
+                FormLayouts2.BuildFormLayout(p11, p2, pcount, p4, gb)
+                ReportPageModule.BuildReportPages(p11, p2, pcount, p4, gb)
+                FormLayouts4.BuildFormLayout(p11, p2, pcount, p4, gb)
+                LayoutBuilder2.BuildLayout(p11, p2, pcount, p4, gb)
+                DialogLayouts.BuildDialogControls(p11, p2, pcount, p4, gb)
+                ScreenBuilder3.BuildScreen(p11, p2, pcount, p4, gb)
+                DialogLayoutBuilder.BuildLayout(p11, p2, pcount, p4, gb)
+                ReportLayout.BuildReportLayout(p11, p2, pcount, p4, gb)
+                ReportLayouts.BuildDialog(p11, p2, pcount, p4, gb)
 
         End Select
 
