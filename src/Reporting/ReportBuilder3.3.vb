@@ -78,15 +78,15 @@ Partial Friend NotInheritable Class ReportBuilder3
 						Else
 							Select Case BatchCount
 								Case 1
-									Call FillCellElement1()
+									Call ComputeCells1()
 								Case 2
-									Call FillCellElement2((True))
+									Call ComputeCells2((True))
 								Case 3
-									Call FillCellElement3((True))
+									Call ComputeCells3((True))
 								Case 4
-									Call FillCellElement4((True))
+									Call ComputeCells4((True))
 								Case 5
-									Call FillCellElement5()
+									Call ComputeCells5()
 								Case 6
 									Call FillCellElement6()
 								Case 7
@@ -216,15 +216,15 @@ Partial Friend NotInheritable Class ReportBuilder3
 					
 					Select Case BatchCount
 						Case 1
-							Call FillCellElement1()
+							Call ComputeCells1()
 						Case 2
-							Call FillCellElement2((True))
+							Call ComputeCells2((True))
 						Case 3
-							Call FillCellElement3((True))
+							Call ComputeCells3((True))
 						Case 4
-							Call FillCellElement4((True))
+							Call ComputeCells4((True))
 						Case 5
-							Call FillCellElement5()
+							Call ComputeCells5()
 						Case 6
 							Call FillCellElement6()
 						Case 7

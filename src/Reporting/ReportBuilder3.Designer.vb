@@ -66,8 +66,8 @@ Partial Friend NotInheritable Class ReportBuilder3
                     _rowValues(3) = ""
                     _rowValues(4) = ""
                     If Profile.Status <> 1 Then
-                        Name = If(Profile.PValue1 < _threshold, StringTable.ReadString(202321), StringTable.ReadString(202328))
-                        _rowValues(5) = ListSamples.FormatNumberValue(Profile.PValue1, Summary)
+                        Name = If(Profile.TwoSidedProbability < _threshold, StringTable.ReadString(202321), StringTable.ReadString(202328))
+                        _rowValues(5) = ListSamples.FormatNumberValue(Profile.TwoSidedProbability, Summary)
                         _rowValues(6) = Name
                     End If
                     AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, HeKind, "", 0)
@@ -76,8 +76,8 @@ Partial Friend NotInheritable Class ReportBuilder3
                     _rowValues(3) = ""
                     _rowValues(4) = ""
                     If Profile.Status <> 1 Then
-                        Name = If(Profile.PValue2 < _threshold, StringTable.ReadString(202321), StringTable.ReadString(202328))
-                        _rowValues(5) = ListSamples.FormatNumberValue(Profile.PValue2, Summary)
+                        Name = If(Profile.LowerProbability < _threshold, StringTable.ReadString(202321), StringTable.ReadString(202328))
+                        _rowValues(5) = ListSamples.FormatNumberValue(Profile.LowerProbability, Summary)
                         _rowValues(6) = Name
                     End If
                     AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, HeKind, "", 0)
@@ -86,8 +86,8 @@ Partial Friend NotInheritable Class ReportBuilder3
                     _rowValues(3) = ""
                     _rowValues(4) = ""
                     If Profile.Status <> 1 Then
-                        Name = If(Profile.PValue3 < _threshold, StringTable.ReadString(202321), StringTable.ReadString(202328))
-                        _rowValues(5) = ListSamples.FormatNumberValue(Profile.PValue3, Summary)
+                        Name = If(Profile.UpperProbability < _threshold, StringTable.ReadString(202321), StringTable.ReadString(202328))
+                        _rowValues(5) = ListSamples.FormatNumberValue(Profile.UpperProbability, Summary)
                         _rowValues(6) = Name
                     End If
                     AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, HeKind, "", 0)
