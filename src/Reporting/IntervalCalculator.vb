@@ -1078,15 +1078,15 @@ LineDone:
         Dim SaveP1, SaveP2, SaveDelta As Double
         Dim I As Integer
         Call Evaluator.UpdateAggregateTotals(Dp.Scores)
-        Dp.Scores.P1 = Dp.P1
-        Dp.Scores.P2 = Dp.P2
+        Dp.Scores.ParamValue1 = Dp.P1
+        Dp.Scores.ParamValue4 = Dp.P2
         Dp.Scores.ParamValue7 = Dp.Delta
-        Dp.Scores.TestVar = Dp.TestVar
-        Dp.Scores.CIVar = Dp.CIVar
+        Dp.Scores.ParamValue3 = Dp.TestVar
+        Dp.Scores.ParamValue6 = Dp.CIVar
         Dp.Scores.ParamValue9 = Dp.Ratio
         Dp.Scores.ParamValue8 = Dp.OddsRatio
-        Dp.Scores.AddFib = Dp.AddFib
-        Dp.Scores.AddFra = Dp.AddFra
+        Dp.Scores.ParamValue2 = Dp.AddFib
+        Dp.Scores.ParamValue5 = Dp.AddFra
         ' Rows are numbered from 1. Each starts at the missing code, so a test that is not run
         ' shows as missing.
         For I = 1 To Dp.NumHyps
@@ -1096,291 +1096,291 @@ LineDone:
             Dp.HypoTestTable(I).Value = -1.7E+308
         Next I
 
-        Call ProbabilityBounds.FillHypothesisResults(1, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-        Call ProbabilityBounds.FillHypothesisResults(5, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-        Call ProbabilityBounds.FillHypothesisResults(9, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-        Call ProbabilityBounds.FillHypothesisResults(10, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-        Call ProbabilityBounds.FillHypothesisResults(13, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-        Call ProbabilityBounds.FillHypothesisResults(16, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+        Call ProbabilityBounds.FillHypothesisResults(1, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+        Call ProbabilityBounds.FillHypothesisResults(5, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+        Call ProbabilityBounds.FillHypothesisResults(9, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+        Call ProbabilityBounds.FillHypothesisResults(10, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+        Call ProbabilityBounds.FillHypothesisResults(13, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+        Call ProbabilityBounds.FillHypothesisResults(16, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
 
         ' And and Or on these Integer switches are bitwise, so with values other than 0 and 1, two
         ' switches pass only if they share a bit. AndAlso stops at the first false part.
         If (Dp.ExactProbabilities And Dp.List) <> 0 AndAlso (Dp.PointProbs Or Dp.CumProbs) <> 0 AndAlso (Dp.CCorER = 1 Or Dp.CCorKP = 1 Or Dp.CCorRisk = 1 Or Dp.MethodOfScores = 1) Then
-            Call ProbabilityBounds.FillHypothesisResults(21, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+            Call ProbabilityBounds.FillHypothesisResults(21, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
         End If
 
-        If Dp.ProbAsy <> 0 AndAlso (Dp.Zscore Or Dp.CCor Or Dp.YesFm) <> 0 Then
-            Call ProbabilityBounds.FillHypothesisResults(24, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+        If Dp.ProbAsy <> 0 AndAlso (Dp.LowerTail Or Dp.CCor Or Dp.YesFm) <> 0 Then
+            Call ProbabilityBounds.FillHypothesisResults(24, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
         End If
 
         If Dp.Yesna <> 0 Then
             If Dp.YesFm <> 0 Then
                 If Dp.PointProbs <> 0 Then
-                    Call ProbabilityBounds.FillHypothesisResults(41, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                    Call ProbabilityBounds.FillHypothesisResults(49, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                    Call ProbabilityBounds.FillHypothesisResults(55, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(41, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(49, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(55, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                     If Dp.ExactProbabilities <> 0 Then
                         If Dp.PointKP <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(43, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(43, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                         If Dp.PointER <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(69, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(69, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                         If Dp.PointRisk <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(70, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(70, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                     End If
                 End If
                 If Dp.CumProbs <> 0 Then
-                    Call ProbabilityBounds.FillHypothesisResults(42, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                    Call ProbabilityBounds.FillHypothesisResults(52, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                    Call ProbabilityBounds.FillHypothesisResults(58, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(42, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(52, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(58, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                     If Dp.ExactProbabilities <> 0 Then
                         If Dp.CumKP <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(71, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(71, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                         If Dp.CumER <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(44, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(44, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                         If Dp.CumRisk <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(72, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(72, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                     End If
                 End If
                 If Dp.ProbAsy <> 0 Then
                     If Dp.ShowAsymptotic <> 0 Then
-                        Call ProbabilityBounds.FillHypothesisResults(81, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                        Call ProbabilityBounds.FillHypothesisResults(82, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                        Call ProbabilityBounds.FillHypothesisResults(81, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                        Call ProbabilityBounds.FillHypothesisResults(82, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                     End If
                     If Dp.ExactProbabilities <> 0 Then
                         If Dp.AsyKP <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(91, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(91, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                         If Dp.AsyER <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(92, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(92, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                     End If
                 End If
             End If
-            If Dp.Zscore <> 0 Then
+            If Dp.LowerTail <> 0 Then
                 ' The Z-score tests run with ZP1, ZP2 and ZDelta, then with the Alt set. P1, P2
                 ' and Delta are saved first and restored after both sets, because the CCor and
                 ' AOCervSD blocks read Dp.Scores.
-                SaveP1 = Dp.Scores.P1
-                SaveP2 = Dp.Scores.P2
+                SaveP1 = Dp.Scores.ParamValue1
+                SaveP2 = Dp.Scores.ParamValue4
                 SaveDelta = Dp.Scores.ParamValue7
-                Dp.Scores.P1 = Dp.ZP1
-                Dp.Scores.P2 = Dp.ZP2
+                Dp.Scores.ParamValue1 = Dp.ZP1
+                Dp.Scores.ParamValue4 = Dp.ZP2
                 Dp.Scores.ParamValue7 = Dp.ZDelta
                 If Dp.PointProbs <> 0 Then
-                    Call ProbabilityBounds.FillHypothesisResults(37, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                    Call ProbabilityBounds.FillHypothesisResults(50, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                    Call ProbabilityBounds.FillHypothesisResults(56, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(37, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(50, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(56, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                     If Dp.ExactProbabilities <> 0 Then
                         If Dp.PointKP <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(39, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(39, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                         If Dp.PointER <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(65, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(65, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                         If Dp.PointRisk <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(66, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(66, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                     End If
                 End If
                 If Dp.CumProbs <> 0 Then
-                    Call ProbabilityBounds.FillHypothesisResults(38, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                    Call ProbabilityBounds.FillHypothesisResults(53, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                    Call ProbabilityBounds.FillHypothesisResults(59, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(38, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(53, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(59, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                     If Dp.ExactProbabilities <> 0 Then
                         If Dp.CumKP <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(67, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(67, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                         If Dp.CumER <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(40, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(40, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                         If Dp.CumRisk <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(68, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(68, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                     End If
                 End If
                 If Dp.ProbAsy <> 0 Then
                     If Dp.ShowAsymptotic <> 0 Then
-                        Call ProbabilityBounds.FillHypothesisResults(83, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                        Call ProbabilityBounds.FillHypothesisResults(84, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                        Call ProbabilityBounds.FillHypothesisResults(83, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                        Call ProbabilityBounds.FillHypothesisResults(84, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                     End If
                     If Dp.ExactProbabilities <> 0 Then
                         If Dp.AsyKP <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(93, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(93, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                         If Dp.AsyER <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(94, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(94, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                     End If
                 End If
                 ' The Alt set follows directly with no restore in between, so these calls see only
                 ' the Alt values of P1, P2 and Delta.
-                Dp.Scores.P1 = Dp.ZP1Alt
-                Dp.Scores.P2 = Dp.ZP2Alt
+                Dp.Scores.ParamValue1 = Dp.ZP1Alt
+                Dp.Scores.ParamValue4 = Dp.ZP2Alt
                 Dp.Scores.ParamValue7 = Dp.ZDeltaAlt
                 If Dp.PointProbs <> 0 Then
-                    Call ProbabilityBounds.FillHypothesisResults(137, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                    Call ProbabilityBounds.FillHypothesisResults(150, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                    Call ProbabilityBounds.FillHypothesisResults(156, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(137, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(150, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(156, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                     If Dp.ExactProbabilities <> 0 Then
                         If Dp.PointKP <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(139, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(139, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                         If Dp.PointER <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(165, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(165, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                         If Dp.PointRisk <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(166, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(166, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                     End If
                 End If
                 If Dp.CumProbs <> 0 Then
-                    Call ProbabilityBounds.FillHypothesisResults(138, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                    Call ProbabilityBounds.FillHypothesisResults(153, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                    Call ProbabilityBounds.FillHypothesisResults(159, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(138, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(153, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(159, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                     If Dp.ExactProbabilities <> 0 Then
                         If Dp.CumKP <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(167, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(167, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                         If Dp.CumER <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(140, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(140, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                         If Dp.CumRisk <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(168, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(168, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                     End If
                 End If
                 If Dp.ProbAsy <> 0 Then
                     If Dp.ShowAsymptotic <> 0 Then
-                        Call ProbabilityBounds.FillHypothesisResults(183, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                        Call ProbabilityBounds.FillHypothesisResults(184, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                        Call ProbabilityBounds.FillHypothesisResults(183, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                        Call ProbabilityBounds.FillHypothesisResults(184, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                     End If
                     If Dp.ExactProbabilities <> 0 Then
                         If Dp.AsyKP <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(193, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(193, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                         If Dp.AsyER <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(194, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(194, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                     End If
                 End If
                 ' The restore must come before the CCor block saves, or that block would save and
                 ' later restore the Z-score values.
-                Dp.Scores.P1 = SaveP1
-                Dp.Scores.P2 = SaveP2
+                Dp.Scores.ParamValue1 = SaveP1
+                Dp.Scores.ParamValue4 = SaveP2
                 Dp.Scores.ParamValue7 = SaveDelta
             End If
             ' This block uses the same save, swap and restore as the Z-score block, with the CCP
             ' values.
             If Dp.CCor <> 0 Then
-                SaveP1 = Dp.Scores.P1
-                SaveP2 = Dp.Scores.P2
+                SaveP1 = Dp.Scores.ParamValue1
+                SaveP2 = Dp.Scores.ParamValue4
                 SaveDelta = Dp.Scores.ParamValue7
-                Dp.Scores.P1 = Dp.CCP1
-                Dp.Scores.P2 = Dp.CCP2
+                Dp.Scores.ParamValue1 = Dp.CCP1
+                Dp.Scores.ParamValue4 = Dp.CCP2
                 Dp.Scores.ParamValue7 = Dp.CCDelta
                 If Dp.PointProbs <> 0 Then
-                    Call ProbabilityBounds.FillHypothesisResults(33, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                    Call ProbabilityBounds.FillHypothesisResults(51, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                    Call ProbabilityBounds.FillHypothesisResults(57, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(33, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(51, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(57, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                     If Dp.ExactProbabilities <> 0 Then
                         If Dp.PointKP <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(35, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(35, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                         If Dp.PointER <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(61, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(61, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                         If Dp.PointRisk <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(62, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(62, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                     End If
                 End If
                 If Dp.CumProbs <> 0 Then
-                    Call ProbabilityBounds.FillHypothesisResults(34, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                    Call ProbabilityBounds.FillHypothesisResults(54, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                    Call ProbabilityBounds.FillHypothesisResults(60, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(34, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(54, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(60, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                     If Dp.ExactProbabilities <> 0 Then
                         If Dp.CumKP <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(63, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(63, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                         If Dp.CumER <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(36, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(36, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                         If Dp.CumRisk <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(64, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(64, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                     End If
                 End If
                 If Dp.ProbAsy <> 0 Then
                     If Dp.ShowAsymptotic <> 0 Then
-                        Call ProbabilityBounds.FillHypothesisResults(85, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                        Call ProbabilityBounds.FillHypothesisResults(86, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                        Call ProbabilityBounds.FillHypothesisResults(85, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                        Call ProbabilityBounds.FillHypothesisResults(86, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                     End If
                     If Dp.ExactProbabilities <> 0 Then
                         If Dp.AsyKP <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(95, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(95, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                         If Dp.AsyER <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(96, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(96, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                     End If
                 End If
-                Dp.Scores.P1 = Dp.CCP1Alt
-                Dp.Scores.P2 = Dp.CCP2Alt
+                Dp.Scores.ParamValue1 = Dp.CCP1Alt
+                Dp.Scores.ParamValue4 = Dp.CCP2Alt
                 Dp.Scores.ParamValue7 = Dp.CCDeltaAlt
                 If Dp.PointProbs <> 0 Then
-                    Call ProbabilityBounds.FillHypothesisResults(133, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                    Call ProbabilityBounds.FillHypothesisResults(151, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                    Call ProbabilityBounds.FillHypothesisResults(157, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(133, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(151, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(157, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                     If Dp.ExactProbabilities <> 0 Then
                         If Dp.PointKP <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(135, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(135, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                         If Dp.PointER <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(161, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(161, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                         If Dp.PointRisk <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(162, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(162, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                     End If
                 End If
                 If Dp.CumProbs <> 0 Then
-                    Call ProbabilityBounds.FillHypothesisResults(134, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                    Call ProbabilityBounds.FillHypothesisResults(154, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                    Call ProbabilityBounds.FillHypothesisResults(160, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(134, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(154, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(160, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                     If Dp.ExactProbabilities <> 0 Then
                         If Dp.CumKP <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(163, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(163, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                         If Dp.CumER <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(136, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(136, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                         If Dp.CumRisk <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(164, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(164, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                     End If
                 End If
                 If Dp.ProbAsy <> 0 Then
                     If Dp.ShowAsymptotic <> 0 Then
-                        Call ProbabilityBounds.FillHypothesisResults(185, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                        Call ProbabilityBounds.FillHypothesisResults(186, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                        Call ProbabilityBounds.FillHypothesisResults(185, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                        Call ProbabilityBounds.FillHypothesisResults(186, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                     End If
                     If Dp.ExactProbabilities <> 0 Then
                         If Dp.AsyKP <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(195, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(195, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                         If Dp.AsyER <> 0 Then
-                            Call ProbabilityBounds.FillHypothesisResults(196, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                            Call ProbabilityBounds.FillHypothesisResults(196, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                         End If
                     End If
                 End If
-                Dp.Scores.P1 = SaveP1
-                Dp.Scores.P2 = SaveP2
+                Dp.Scores.ParamValue1 = SaveP1
+                Dp.Scores.ParamValue4 = SaveP2
                 Dp.Scores.ParamValue7 = SaveDelta
             End If
         End If
@@ -1389,51 +1389,51 @@ LineDone:
         If Dp.AOCervSD <> 0 Then
             If Dp.PointProbs <> 0 Then
                 If Dp.ShowAsymptotic <> 0 Then
-                    Call ProbabilityBounds.FillHypothesisResults(45, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                    Call ProbabilityBounds.FillHypothesisResults(73, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                    Call ProbabilityBounds.FillHypothesisResults(74, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(45, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(73, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(74, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                 End If
                 If Dp.ExactProbabilities <> 0 Then
                     If Dp.PointKP <> 0 Then
-                        Call ProbabilityBounds.FillHypothesisResults(47, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                        Call ProbabilityBounds.FillHypothesisResults(47, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                     End If
                     If Dp.PointER <> 0 Then
-                        Call ProbabilityBounds.FillHypothesisResults(75, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                        Call ProbabilityBounds.FillHypothesisResults(75, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                     End If
                     If Dp.PointRisk <> 0 Then
-                        Call ProbabilityBounds.FillHypothesisResults(76, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                        Call ProbabilityBounds.FillHypothesisResults(76, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                     End If
                 End If
             End If
             If Dp.CumProbs <> 0 Then
                 If Dp.ShowAsymptotic <> 0 Then
-                    Call ProbabilityBounds.FillHypothesisResults(77, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                    Call ProbabilityBounds.FillHypothesisResults(46, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                    Call ProbabilityBounds.FillHypothesisResults(78, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(77, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(46, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(78, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                 End If
                 If Dp.ExactProbabilities <> 0 Then
                     If Dp.CumKP <> 0 Then
-                        Call ProbabilityBounds.FillHypothesisResults(79, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                        Call ProbabilityBounds.FillHypothesisResults(79, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                     End If
                     If Dp.CumER <> 0 Then
-                        Call ProbabilityBounds.FillHypothesisResults(48, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                        Call ProbabilityBounds.FillHypothesisResults(48, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                     End If
                     If Dp.CumRisk <> 0 Then
-                        Call ProbabilityBounds.FillHypothesisResults(80, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                        Call ProbabilityBounds.FillHypothesisResults(80, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                     End If
                 End If
             End If
             If Dp.ProbAsy <> 0 Then
                 If Dp.ShowAsymptotic <> 0 Then
-                    Call ProbabilityBounds.FillHypothesisResults(87, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
-                    Call ProbabilityBounds.FillHypothesisResults(88, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(87, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                    Call ProbabilityBounds.FillHypothesisResults(88, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                 End If
                 If Dp.ExactProbabilities <> 0 Then
                     If Dp.AsyKP <> 0 Then
-                        Call ProbabilityBounds.FillHypothesisResults(89, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                        Call ProbabilityBounds.FillHypothesisResults(89, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                     End If
                     If Dp.AsyER <> 0 Then
-                        Call ProbabilityBounds.FillHypothesisResults(90, Dp.Zscore, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
+                        Call ProbabilityBounds.FillHypothesisResults(90, Dp.LowerTail, Dp.CCor, Dp.YesFm, Dp.YesFa, Dp.Scores, Dp.HypoTestTable, Owner)
                     End If
                 End If
             End If

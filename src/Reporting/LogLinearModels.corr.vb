@@ -937,7 +937,7 @@ Partial Module LogLinearModels
         Public ZP2 As Double
         Public ZP2Alt As Double
         Public ZProb As ZProbRecord
-        Public ZScore As Integer
+        Public ZScore As ZProbRecord
         Public ZValue As Double
 
         Public Structure CellCountsRecord

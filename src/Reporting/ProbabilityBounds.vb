@@ -787,14 +787,14 @@ Namespace Reporting
             FillHypothesisResults(13, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
 
             ' The exact conditional tests run only when ParamValue16 does not exceed Limits.MaxN.
-            If C.Exact <> 0 AndAlso C.Params.ParamValue16 <= C.Limits.MaxN Then
+            If C.ExactProbabilities <> 0 AndAlso C.Params.ParamValue16 <= C.Limits.MaxN Then
                 FillHypothesisResults(16, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
             End If
 
             ' The flags are combined with bitwise And and Or on integers. Or is nonzero if any
             ' flag is, but And is nonzero only if Exact and ProfileTest share a set bit, so values
             ' 1 and 2 would skip this test.
-            If (C.Exact And C.ProfileTest) <> 0 AndAlso (C.Difference Or C.Ratio) <> 0 Then
+            If (C.ExactProbabilities And C.ProfileTest) <> 0 AndAlso (C.Difference Or C.Ratio) <> 0 Then
                 FillHypothesisResults(21, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
             End If
 
@@ -810,7 +810,7 @@ Namespace Reporting
                         FillHypothesisResults(41, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                         FillHypothesisResults(49, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                         FillHypothesisResults(55, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
-                        If C.Exact <> 0 Then
+                        If C.ExactProbabilities <> 0 Then
                             If C.DiffScore0 <> 0 Then
                                 FillHypothesisResults(43, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                             End If
@@ -826,7 +826,7 @@ Namespace Reporting
                         FillHypothesisResults(42, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                         FillHypothesisResults(52, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                         FillHypothesisResults(58, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
-                        If C.Exact <> 0 Then
+                        If C.ExactProbabilities <> 0 Then
                             If C.RatioScore0 <> 0 Then
                                 FillHypothesisResults(71, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                             End If
@@ -843,7 +843,7 @@ Namespace Reporting
                             FillHypothesisResults(81, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                             FillHypothesisResults(82, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                         End If
-                        If C.Exact <> 0 Then
+                        If C.ExactProbabilities <> 0 Then
                             If C.OddsScore0 <> 0 Then
                                 FillHypothesisResults(91, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                             End If
@@ -859,7 +859,7 @@ Namespace Reporting
                         FillHypothesisResults(37, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                         FillHypothesisResults(50, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                         FillHypothesisResults(56, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
-                        If C.Exact <> 0 Then
+                        If C.ExactProbabilities <> 0 Then
                             If C.DiffScore0 <> 0 Then
                                 FillHypothesisResults(39, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                             End If
@@ -875,7 +875,7 @@ Namespace Reporting
                         FillHypothesisResults(38, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                         FillHypothesisResults(53, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                         FillHypothesisResults(59, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
-                        If C.Exact <> 0 Then
+                        If C.ExactProbabilities <> 0 Then
                             If C.RatioScore0 <> 0 Then
                                 FillHypothesisResults(67, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                             End If
@@ -892,7 +892,7 @@ Namespace Reporting
                             FillHypothesisResults(83, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                             FillHypothesisResults(84, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                         End If
-                        If C.Exact <> 0 Then
+                        If C.ExactProbabilities <> 0 Then
                             If C.OddsScore0 <> 0 Then
                                 FillHypothesisResults(93, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                             End If
@@ -908,7 +908,7 @@ Namespace Reporting
                         FillHypothesisResults(33, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                         FillHypothesisResults(51, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                         FillHypothesisResults(57, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
-                        If C.Exact <> 0 Then
+                        If C.ExactProbabilities <> 0 Then
                             If C.DiffScore0 <> 0 Then
                                 FillHypothesisResults(35, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                             End If
@@ -924,7 +924,7 @@ Namespace Reporting
                         FillHypothesisResults(34, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                         FillHypothesisResults(54, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                         FillHypothesisResults(60, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
-                        If C.Exact <> 0 Then
+                        If C.ExactProbabilities <> 0 Then
                             If C.RatioScore0 <> 0 Then
                                 FillHypothesisResults(63, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                             End If
@@ -941,7 +941,7 @@ Namespace Reporting
                             FillHypothesisResults(85, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                             FillHypothesisResults(86, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                         End If
-                        If C.Exact <> 0 Then
+                        If C.ExactProbabilities <> 0 Then
                             If C.OddsScore0 <> 0 Then
                                 FillHypothesisResults(95, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                             End If
@@ -960,7 +960,7 @@ Namespace Reporting
                         FillHypothesisResults(73, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                         FillHypothesisResults(74, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                     End If
-                    If C.Exact <> 0 Then
+                    If C.ExactProbabilities <> 0 Then
                         If C.DiffScore0 <> 0 Then
                             FillHypothesisResults(47, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                         End If
@@ -978,7 +978,7 @@ Namespace Reporting
                         FillHypothesisResults(46, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                         FillHypothesisResults(78, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                     End If
-                    If C.Exact <> 0 Then
+                    If C.ExactProbabilities <> 0 Then
                         If C.RatioScore0 <> 0 Then
                             FillHypothesisResults(79, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                         End If
@@ -995,7 +995,7 @@ Namespace Reporting
                         FillHypothesisResults(87, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                         FillHypothesisResults(88, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                     End If
-                    If C.Exact <> 0 Then
+                    If C.ExactProbabilities <> 0 Then
                         If C.OddsScore0 <> 0 Then
                             FillHypothesisResults(89, C.LowerTail, C.UpperTail, C.TwoSided, C.GridState, C.Params, C.HTypes, Frame)
                         End If
