@@ -222,7 +222,7 @@ Namespace Reporting
 
                             ChartHelpers.PollForCancel()
 
-                            Call StatisticsCalculator.ComputeStatistics(BreakParameters(1), Factors, ResultGrid, Spacing, GridValues, IndexList, Panel2)
+                            Call StatisticsCalculator.ComputeBreaks(BreakParameters(1), Factors, ResultGrid, Spacing, GridValues, IndexList, Panel2)
 
                             ' Set after the statistics run for this pair. With 4 breaks this gives
                             ' 10.

@@ -347,7 +347,7 @@ Partial Public NotInheritable Class DescTables11
 			' plus break variables after this branch, so that reset must stay after it.
 			BreakParams(1).NumVars = BreakParams(1).NumBreakVars
 			BreakParams(2).NumVars = BreakParams(2).NumBreakVars
-			StatisticsCalculator.ComputeBreakCells(BreakParams(1), RowFactors, LabelGrid, Weights, CellValues, ColumnIndexes, ParentPanel, False, False)
+			StatisticsCalculator.ComputeBreaks(BreakParams(1), RowFactors, LabelGrid, Weights, CellValues, ColumnIndexes, ParentPanel, False, False)
 			BreakParams(2).NumBreaks = BreakParams(1).NumBreaks
 			Found = BreakParams(1).NumBreaks > 0
 		Else

@@ -185,7 +185,7 @@ Namespace ZENDEZO
 							_crossTab.Break(_crossTab.RowVar) = CType(_crossTab.ByRvars(RowIndex).Clone, Factors.FactorType)
 
 							Call ChartHelpers.PollForCancel()
-							Call StatisticsCalculator.AdjustBreaksMultiway(_crossTab.BreakParams(1), _crossTab.Break, _crossTab.BreakValues, _crossTab.BreakCounts, _crossTab.BreakLabels, _crossTab.BreakRows, _panelForm)
+							Call StatisticsCalculator.ComputeBreaks(_crossTab.BreakParams(1), _crossTab.Break, _crossTab.BreakValues, _crossTab.BreakCounts, _crossTab.BreakLabels, _crossTab.BreakRows, _panelForm)
 							' Six rows are reserved beyond the break count.
 							GlobalSettings.CurrentSheetFormat.ExtraRows = _crossTab.BreakParams(1).NumBreaks + 6
 

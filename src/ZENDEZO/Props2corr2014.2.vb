@@ -181,7 +181,7 @@ Partial Public NotInheritable Class Props2corr2014
                         _crossTab.Break(_crossTab.RowVar) = CType(_crossTab.ByRvars(XByVar).Clone, Factors.FactorType)
                         ' Checked once per pair, before the computation.
                         Call ChartHelpers.PollForCancel()
-                        Call StatisticsCalculator.BreakMain(_crossTab.BreakParams(1), _crossTab.Break, _crossTab.BreakValues, _crossTab.BreakCounts, _crossTab.BreakLabels, _crossTab.BreakRows, _panelForm)
+                        Call StatisticsCalculator.ComputeBreaks(_crossTab.BreakParams(1), _crossTab.Break, _crossTab.BreakValues, _crossTab.BreakCounts, _crossTab.BreakLabels, _crossTab.BreakRows, _panelForm)
                         ' For example, 10 breaks give 16 extra rows.
                         GlobalSettings.CurrentSheetFormat.ExtraRows = _crossTab.BreakParams(1).NumBreaks + 6
                         If _crossTab.BreakParams(1).Freq.VarNo > 0 Then
