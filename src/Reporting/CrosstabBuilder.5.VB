@@ -6,8 +6,8 @@ Partial Friend NotInheritable Class CrosstabBuilder
     Private Sub Initialize()
 
         ModelInfo.Row = 1
-        StatisticsCalculator.StartBreakdown(ModelInfo, BreakParams(ActiveFactor), RowCount, LevelFactors, FactorIndexes, LevelCodes,
-         HeaderGrid, DataVars)
+        StatisticsCalculator.PrepareDesign(ModelInfo, BreakParams(ActiveFactor), RowCount, LevelFactors, FactorIndexes, LevelCodes,
+         HeaderGrid, DataVars, 1)
 
         CalcContext.Columns = ModelInfo.Layer
         CalcContext.Counts(1) = 0
