@@ -403,9 +403,9 @@ Partial Public NotInheritable Class DescTables11
 					Case 0
 						BuildTableEntries(brk, TableState)
 					Case 1
-						BuildLegendTableEntries(brk, TableState)
+						BuildTableEntries(brk, TableState, 1)
 					Case 2
-						BuildCombinedTableEntries(brk, TableState)
+						BuildTableEntries(brk, TableState, 2)
 				End Select
 				GlobalSettings.CurrentSheetFormat.Anchored = 32000
 			End If

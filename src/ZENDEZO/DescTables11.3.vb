@@ -8,7 +8,7 @@ Partial Public NotInheritable Class DescTables11
 	''' is positive, then splits it into tables and prints each. Tables are still printed when no
 	''' row matched, with labels but no values.
 	''' </summary>
-	Private Sub BuildTableEntries(ByVal d As Integer, ByRef e As Reporting.Constants.PanelState)
+	Private Sub BuildTableEntries(ByVal d As Integer, ByRef e As Reporting.Constants.PanelState, Optional ByVal layout As Integer = 0)
 		Dim index, i As Integer
 		Dim j As Integer
 		Dim k As Integer
@@ -76,7 +76,12 @@ Partial Public NotInheritable Class DescTables11
 				Next j
 			End If
 		End If
-		m = BuildTableForRows(xe, e)
+		' The layout (TableState.Top) picks the builder: 0 by rows, 1 by columns, 2 one axis.
+		Select Case layout
+			Case 1 : m = BuildTableForColumns(xe, e)
+			Case 2 : m = BuildSingleAxisTable(xe, e)
+			Case Else : m = BuildTableForRows(xe, e)
+		End Select
 		For j = 1 To m.MaxIndex
 			Call Reporting.PanelAnalysis.MxMatPrint(Reporting.StringTable.ReadString(294480), Level2Count, HasGroupBy, m.Tables(j), e, ExtraInfo, RowSpan, HeaderInfo)
 			Call WriteSectionTitle(j, m.MaxIndex, xe, m.Tables(j), e)
