@@ -165,7 +165,7 @@ Partial Friend NotInheritable Class CrosstabBuilder
 				BuildTable()
 				
 				' Only this variant prints each pair right after it is built.
-				PrintNestedTable()
+				PrintFullModelCells()
 				
 			Next LevelCount
 			
