@@ -14,6 +14,7 @@ Partial Public NotInheritable Class MichaelisMenten
         Dim retCode As Integer
         Dim msg As String = ""
         Dim part As Integer
+        Dim grp As Integer
 
         _plotObjects = panelObjects
         _panel = panelForm
@@ -66,7 +67,8 @@ Partial Public NotInheritable Class MichaelisMenten
             End If
             WriteGroupResults(_groupIndex)
         Next
-        If _fit.ShowFTest <> 0 Then part = 11 : WriteReportSection(part, _fit.NGrps, _fit, _groups, _header, _rulers)
+        ' WriteReportSection sets its group index itself for this all-groups table.
+        If _fit.ShowFTest <> 0 Then part = 11 : grp = 0 : WriteReportSection(part, grp, _fit, _groups, _header, _rulers)
 
         ProcDataHelpers.WriteReportHeader(_panel, _header, "")
         _panel.BuildProcSettingsReport(1, _header)
