@@ -496,7 +496,7 @@ Module BoundsCalculator
 
 	End Sub
 
-	Public Sub RunFullAnalysis(ByRef Res As Calculation.ResultSet)
+	Public Sub RunFullAnalysis(ByRef Res As ResultHolder.ResultSet)
 
 		ComputeMarginalTotals(Res.Table)
 		Res.McNemar.HypoValue = Res.ChiSquareTest.NullValue
@@ -504,13 +504,13 @@ Module BoundsCalculator
 		If Res.ChiSquareTest.NullValue = 0 Then
 			ComputeHypothesisStatistics(Res.HypoMethod, Res.Table, Res.McNemar, Res.McNemarCorrected)
 			' This must follow ComputeHypothesisStatistics because it reads McNemar.Ts.
-			SumBinomialTailProbability(Res.Table.CellB + Res.Table.CellC, Res.McNemar.Ts, Res.ExactTest.Prob)
+			SumBinomialTailProbability(Res.Table.CellB + Res.Table.CellC, Res.McNemar.Ts, Res.ResultC.Prob)
 		Else
 			Res.McNemar.Ts = -1.7E+308
 			Res.McNemar.Prob = -1.7E+308
 			Res.McNemarCorrected.Ts = -1.7E+308
 			Res.McNemarCorrected.Prob = -1.7E+308
-			Res.ExactTest.Prob = -1.7E+308
+			Res.ResultC.Prob = -1.7E+308
 		End If
 
 		Dim Work As Double
@@ -528,12 +528,12 @@ Module BoundsCalculator
 		' outputs keep their previous values.
 		If Res.Table.N <= 0 Then Exit Sub
 
-		Res.P1.Value = Res.Table.P1
-		Res.P2.Value = Res.Table.P2
+		Res.ReinforcementRatio.Value = Res.Table.P1
+		Res.ShearRatio.Value = Res.Table.P2
 		Method = 1
-		IntervalCalculator.ComputeSingleProportionLimits(Method, Res.Table.Row1, Res.Table.N, Work, Res.IntervalAlpha, Res.P1)
+		IntervalCalculator.ComputeSingleProportionLimits(Method, Res.Table.Row1, Res.Table.N, Work, Res.IntervalAlpha, Res.ReinforcementRatio)
 		Method = 1
-		IntervalCalculator.ComputeSingleProportionLimits(Method, Res.Table.Col1, Res.Table.N, Work, Res.IntervalAlpha, Res.P2)
+		IntervalCalculator.ComputeSingleProportionLimits(Method, Res.Table.Col1, Res.Table.N, Work, Res.IntervalAlpha, Res.ShearRatio)
 
 		Method = 0
 		Temp = Abs(Res.IntervalAlpha)
@@ -543,7 +543,7 @@ Module BoundsCalculator
 		ComputeLimits(Method, Res.Table, Temp, Res.DifferenceScore)
 		Method = 2
 		Temp = Abs(Res.IntervalAlpha)
-		ComputeLimits(Method, Res.Table, Temp, Res.Difference)
+		ComputeLimits(Method, Res.Table, Temp, Res.DifferenceRatio)
 		Method = 3
 		Temp = Abs(Res.IntervalAlpha)
 		ComputeLimits(Method, Res.Table, Temp, Res.DifferenceCorrected)

@@ -75,8 +75,6 @@ Partial Module ResultHolder
         Public FirstInterval As EstimateTypes.ConLimType
         Public SecondInterval As EstimateTypes.ConLimType
         Public ResultCount As Integer
-        Public TailBoundedRange As EstimateTypes.EquivTestType
-        Public BoundedRange As EstimateTypes.EquivTestType
         Public Rounding As Double
         Public Tolerance As Double
         Public ShowMethod1 As Integer
@@ -157,10 +155,38 @@ Partial Module ResultHolder
         Public Target3 As TargetSpec
         Public Target4 As TargetSpec
         Public Target5 As TargetSpec
-        Public LowerTest As ZTestResult
-        Public UpperTest As ZTestResult
-        Public TTest As TailTestResult
-        Public LciTest As TailTestResult
+        Public Table As Calculation.Cursor2
+        Public HypoMethod As Integer
+        Public IntervalAlpha As Double
+        Public EquivAlpha As Double
+        Public TestAlpha As Double
+        Public McNemar As AnalysisModels.HypoType
+        Public McNemarCorrected As AnalysisModels.HypoType
+        Public ResultC As AnalysisModels.HypoType
+        Public ExactCI As EstimateTypes.ConLimType
+        Public OddsRatioExact As EstimateTypes.ConLimType
+        Public OddsRatioLog As EstimateTypes.ConLimType
+        Public DifferenceExact As EstimateTypes.ConLimType
+        Public DifferenceScore As EstimateTypes.ConLimType
+        Public DifferenceRatio As EstimateTypes.ConLimType
+        Public DifferenceCorrected As EstimateTypes.ConLimType
+        Public Ratio As EstimateTypes.ConLimType
+        Public RatioScore As EstimateTypes.ConLimType
+        Public DiffEquivalence As EstimateTypes.EquivTestType
+        Public RatioEquivalence As EstimateTypes.EquivTestType
+        Public NonInfLower As TestRecord
+        Public NonInfUpper As TestRecord
+        Public RatioLower As TestRecord
+        Public RatioUpper As TestRecord
+        Public DiffUpperTest As TestRecord
+        Public DiffLowerTest As TestRecord
+        Public ChiSquareTest As TestRecord
+        Public NonInfTest As TestRecord
+        Public SuperTest As TestRecord
+        Public SuperChiSquare As TestRecord
+        Public RatioSuperTest As TestRecord
+        Public RatioNonInfTest As TestRecord
+        Public RatioChiSquare As TestRecord
     End Structure
 
     Partial Structure Outcome

@@ -16,16 +16,18 @@ Partial Module ResultHolder
             Public Width2 As Double
         End Structure
 
-        ''' <summary>One one-sided z test of an equivalence bound: its statistic and probability.</summary>
-        Public Structure ZTestResult
-            Public ZValue As Double
+        ''' <summary>
+        ''' One test of the two correlated proportions: NullValue and Alpha are its inputs; the
+        ''' estimate, its standard error, the statistic, its probability and the decision its result.
+        ''' </summary>
+        Public Structure TestRecord
+            Public NullValue As Double
+            Public Alpha As Double
+            Public Estimate As Double
+            Public StdError As Double
+            Public Statistic As Double
             Public Probability As Double
-        End Structure
-
-        ''' <summary>One one-sided test of an equivalence bound: its distribution value and p-value.</summary>
-        Public Structure TailTestResult
-            Public Cdf As Double
-            Public PValue As Double
+            Public Decision As String
         End Structure
 
     End Structure

@@ -7,7 +7,7 @@ Namespace ZENDEZO
             ' written.
             If _detailItem.ResultCount <> 0 Then
 
-                RangeText = Reporting.StringTable.ReadString(1305205) & _detailItem.TailBoundedRange.LowBound & Reporting.StringTable.ReadString(1305222) & _detailItem.TailBoundedRange.UpBound
+                RangeText = Reporting.StringTable.ReadString(1305205) & _detailItem.RatioEquivalence.LowBound & Reporting.StringTable.ReadString(1305222) & _detailItem.RatioEquivalence.UpBound
                 LabelSuffix = Reporting.StringTable.ReadString(993689)
 
                 Reporting.AutoReportModule.SetReportTitleOnly(Reporting.StringTable.ReadString(1305247), 0, _header)
@@ -32,14 +32,14 @@ Namespace ZENDEZO
                 ' Each value uses its own format: the interval uses NumberFormat2, the Z
                 ' statistics use Rounding, and the probabilities and overall p-value use
                 ' Tolerance.
-                _rowValues(2) = Reporting.ListSamples.FormatNumberValue(_detailItem.BoundedRange.CI.Value, _detailItem.NumberFormat2)
-                _rowValues(3) = Reporting.ListSamples.FormatNumberValue(_detailItem.LowerTest.ZValue, _detailItem.Rounding)
-                _rowValues(4) = Reporting.ListSamples.FormatNumberValue(_detailItem.LowerTest.Probability, _detailItem.Tolerance)
-                _rowValues(5) = Reporting.ListSamples.FormatNumberValue(_detailItem.UpperTest.ZValue, _detailItem.Rounding)
-                _rowValues(6) = Reporting.ListSamples.FormatNumberValue(_detailItem.UpperTest.Probability, _detailItem.Tolerance)
-                _rowValues(7) = Reporting.ListSamples.FormatNumberValue(_detailItem.TailBoundedRange.PValue, _detailItem.Tolerance)
+                _rowValues(2) = Reporting.ListSamples.FormatNumberValue(_detailItem.DiffEquivalence.CI.Value, _detailItem.NumberFormat2)
+                _rowValues(3) = Reporting.ListSamples.FormatNumberValue(_detailItem.RatioLower.Statistic, _detailItem.Rounding)
+                _rowValues(4) = Reporting.ListSamples.FormatNumberValue(_detailItem.RatioLower.Probability, _detailItem.Tolerance)
+                _rowValues(5) = Reporting.ListSamples.FormatNumberValue(_detailItem.RatioUpper.Statistic, _detailItem.Rounding)
+                _rowValues(6) = Reporting.ListSamples.FormatNumberValue(_detailItem.RatioUpper.Probability, _detailItem.Tolerance)
+                _rowValues(7) = Reporting.ListSamples.FormatNumberValue(_detailItem.RatioEquivalence.PValue, _detailItem.Tolerance)
                 ' The decision is stored as it stands, without number formatting.
-                _rowValues(8) = _detailItem.TailBoundedRange.Decision
+                _rowValues(8) = _detailItem.RatioEquivalence.Decision
 
                 Reporting.AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _rowValues(8), 0, _header, "", 0)
                 Reporting.AutoReportModule.AddFooterText(Reporting.StringTable.ReadString(1302708), 0, _header, 0)

@@ -133,14 +133,14 @@ Partial Public NotInheritable Class Props2corr2014
                 ' Abs makes the upper bound positive, and it must then lie strictly between 0 and
                 ' 1. The lower bound has no Abs and must lie strictly between -1 and 0. For
                 ' example, 0.4 and -0.3 pass.
-                _detailItem.BoundedRange.UpBound = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(487).V(0)))
-                If _detailItem.BoundedRange.UpBound >= 1 Or _detailItem.BoundedRange.UpBound <= 0 Then
+                _detailItem.DiffEquivalence.UpBound = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(487).V(0)))
+                If _detailItem.DiffEquivalence.UpBound >= 1 Or _detailItem.DiffEquivalence.UpBound <= 0 Then
                     _crossTab.FormError = StringTable.ReadString(1300874)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
                 End If
-                _detailItem.BoundedRange.LowBound = SpecialFunctions.ToDouble2(_panelObjects(488).V(0))
-                If _detailItem.BoundedRange.LowBound >= 0 Or _detailItem.BoundedRange.LowBound <= -1 Then
+                _detailItem.DiffEquivalence.LowBound = SpecialFunctions.ToDouble2(_panelObjects(488).V(0))
+                If _detailItem.DiffEquivalence.LowBound >= 0 Or _detailItem.DiffEquivalence.LowBound <= -1 Then
                     _crossTab.FormError = StringTable.ReadString(1300997)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
@@ -214,14 +214,14 @@ Partial Public NotInheritable Class Props2corr2014
                 _detailItem.TailCheckEnabled = CInt(_panelObjects(492).V(0))
                 ' After Abs the tail upper bound must exceed 1 and the lower bound must be below
                 ' 1. For example, 2.5 and 0.8 pass.
-                _detailItem.TailBoundedRange.UpBound = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(490).V(0)))
-                If _detailItem.TailBoundedRange.UpBound <= 1 Then
+                _detailItem.RatioEquivalence.UpBound = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(490).V(0)))
+                If _detailItem.RatioEquivalence.UpBound <= 1 Then
                     _crossTab.FormError = StringTable.ReadString(1301215)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
                 End If
-                _detailItem.TailBoundedRange.LowBound = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(491).V(0)))
-                If _detailItem.TailBoundedRange.LowBound >= 1 Then
+                _detailItem.RatioEquivalence.LowBound = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(491).V(0)))
+                If _detailItem.RatioEquivalence.LowBound >= 1 Then
                     _crossTab.FormError = StringTable.ReadString(1301302)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
@@ -278,8 +278,8 @@ Partial Public NotInheritable Class Props2corr2014
         _detailItem.DoubleAlphaLabel = StringTable.ReadString(50523) & ListSamples.FormatNumberValue(100 * (1 - _detailItem.DoubleAlpha), _detailItem.PercentFormat) & StringTable.ReadString(29421)
         ' This is a one-sided critical value taken at alpha itself, not at twice alpha.
         _detailItem.ZAlpha = Math.Abs(DistributionFunctions.NormalQuantile(_detailItem.AlphaValue))
-        _detailItem.BoundedRange.Alpha = _detailItem.AlphaValue
-        _detailItem.TailBoundedRange.Alpha = _detailItem.AlphaValue
+        _detailItem.DiffEquivalence.Alpha = _detailItem.AlphaValue
+        _detailItem.RatioEquivalence.Alpha = _detailItem.AlphaValue
 
     End Sub
 

@@ -28,7 +28,7 @@ Partial Public NotInheritable Class Props2corr2014
                     AutoReportModule.ApplyTabPreset(3, tabStops, _rulers(6))
                     AutoReportModule.ApplyRulerJustifications(_rulers(6), _header)
                     AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1302218), 0, _header)
-                    AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1302327) & _detailItem.ResultG.Parameter & StringTable.ReadString(1302356) & _detailItem.ResultG.Parameter, 0, _header, 3)
+                    AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1302327) & _detailItem.SuperChiSquare.NullValue & StringTable.ReadString(1302356) & _detailItem.SuperChiSquare.NullValue, 0, _header, 3)
                     ' The three heading lines each pass seven cells, one per row column. The third
                     ' line adds RunLabel to its last heading.
                     AutoReportModule.Invoke(StringTable.ReadString(1302395), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(200780), 0, StringTable.ReadString(1106485), 0, StringTable.ReadString(525666), 0, StringTable.ReadString(826242), 0, _header)
@@ -43,19 +43,19 @@ Partial Public NotInheritable Class Props2corr2014
                     ' The suffix is added when ResultE.Parameter is nonzero. The footnote written
                     ' further down uses that same value for tests A to C, so the two conditions
                     ' have to change together.
-                    _rowValues(1) = StringTable.ReadString(1302458) & If(_detailItem.ResultE.Parameter <> 0, StringTable.ReadString(911208), "")
+                    _rowValues(1) = StringTable.ReadString(1302458) & If(_detailItem.ChiSquareTest.NullValue <> 0, StringTable.ReadString(911208), "")
                     _rowValues(2) = ListSamples.FormatNumberValue(_detailItem.ReinforcementRatio.Value, _detailItem.NumberFormat2)
                     _rowValues(3) = ListSamples.FormatNumberValue(_detailItem.ShearRatio.Value, _detailItem.NumberFormat2)
                     _rowValues(4) = ListSamples.FormatNumberValue(_detailItem.DifferenceRatio.Value, _detailItem.NumberFormat2)
-                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.ResultA.Ts, _detailItem.Rounding)
-                    _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.ResultA.Prob, _detailItem.Tolerance)
+                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.McNemar.Ts, _detailItem.Rounding)
+                    _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.McNemar.Prob, _detailItem.Tolerance)
                     ' A probability equal to -1.7E+308 is still formatted in column 6, but it gets
                     ' no decision. Column 7 then stays Nothing and is passed to AppendValues as
                     ' Nothing.
-                    If _detailItem.ResultA.Prob <> -1.7E+308 Then
+                    If _detailItem.McNemar.Prob <> -1.7E+308 Then
                         ' The comparison is strict. With Prob 0.05 and Alpha 0.05 the row gets
                         ' 202328, not 202321.
-                        If _detailItem.ResultA.Prob < _detailItem.Alpha Then
+                        If _detailItem.McNemar.Prob < _detailItem.Alpha Then
                             _rowValues(7) = StringTable.ReadString(202321)
                         Else
                             _rowValues(7) = StringTable.ReadString(202328)
@@ -66,14 +66,14 @@ Partial Public NotInheritable Class Props2corr2014
 
                 If _detailItem.Flag0B <> 0 Then
                     _rowValues = New Object(7) {}
-                    _rowValues(1) = StringTable.ReadString(1302473) & If(_detailItem.ResultE.Parameter <> 0, StringTable.ReadString(911208), "")
+                    _rowValues(1) = StringTable.ReadString(1302473) & If(_detailItem.ChiSquareTest.NullValue <> 0, StringTable.ReadString(911208), "")
                     _rowValues(2) = ListSamples.FormatNumberValue(_detailItem.ReinforcementRatio.Value, _detailItem.NumberFormat2)
                     _rowValues(3) = ListSamples.FormatNumberValue(_detailItem.ShearRatio.Value, _detailItem.NumberFormat2)
                     _rowValues(4) = ListSamples.FormatNumberValue(_detailItem.DifferenceRatio.Value, _detailItem.NumberFormat2)
-                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.ResultB.Ts, _detailItem.Rounding)
-                    _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.ResultB.Prob, _detailItem.Tolerance)
-                    If _detailItem.ResultB.Prob <> -1.7E+308 Then
-                        If _detailItem.ResultB.Prob < _detailItem.Alpha Then
+                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.McNemarCorrected.Ts, _detailItem.Rounding)
+                    _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.McNemarCorrected.Prob, _detailItem.Tolerance)
+                    If _detailItem.McNemarCorrected.Prob <> -1.7E+308 Then
+                        If _detailItem.McNemarCorrected.Prob < _detailItem.Alpha Then
                             _rowValues(7) = StringTable.ReadString(202321)
                         Else
                             _rowValues(7) = StringTable.ReadString(202328)
@@ -84,7 +84,7 @@ Partial Public NotInheritable Class Props2corr2014
 
                 If _detailItem.Flag0C <> 0 Then
                     _rowValues = New Object(7) {}
-                    _rowValues(1) = StringTable.ReadString(1302508) & If(_detailItem.ResultE.Parameter <> 0, StringTable.ReadString(911208), "")
+                    _rowValues(1) = StringTable.ReadString(1302508) & If(_detailItem.ChiSquareTest.NullValue <> 0, StringTable.ReadString(911208), "")
                     _rowValues(2) = ListSamples.FormatNumberValue(_detailItem.ReinforcementRatio.Value, _detailItem.NumberFormat2)
                     _rowValues(3) = ListSamples.FormatNumberValue(_detailItem.ShearRatio.Value, _detailItem.NumberFormat2)
                     _rowValues(4) = ListSamples.FormatNumberValue(_detailItem.DifferenceRatio.Value, _detailItem.NumberFormat2)
@@ -108,12 +108,12 @@ Partial Public NotInheritable Class Props2corr2014
                     _rowValues(2) = ListSamples.FormatNumberValue(_detailItem.ReinforcementRatio.Value, _detailItem.NumberFormat2)
                     _rowValues(3) = ListSamples.FormatNumberValue(_detailItem.ShearRatio.Value, _detailItem.NumberFormat2)
                     _rowValues(4) = ListSamples.FormatNumberValue(_detailItem.DifferenceRatio.Value, _detailItem.NumberFormat2)
-                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.ResultD.Statistic, _detailItem.Rounding)
-                    _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.ResultD.ProbLevel, _detailItem.Tolerance)
+                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.DiffLowerTest.Statistic, _detailItem.Rounding)
+                    _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.DiffLowerTest.Probability, _detailItem.Tolerance)
                     ' Test D's decision is copied from the result as it stands. It is not
                     ' recomputed against Alpha here, so this row ignores both the sentinel check
                     ' and the Alpha comparison used for A, B, C and E.
-                    _rowValues(7) = _detailItem.ResultD.Decision
+                    _rowValues(7) = _detailItem.DiffLowerTest.Decision
                     AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _header, "", 0)
                 End If
 
@@ -123,10 +123,10 @@ Partial Public NotInheritable Class Props2corr2014
                     _rowValues(2) = ListSamples.FormatNumberValue(_detailItem.ReinforcementRatio.Value, _detailItem.NumberFormat2)
                     _rowValues(3) = ListSamples.FormatNumberValue(_detailItem.ShearRatio.Value, _detailItem.NumberFormat2)
                     _rowValues(4) = ListSamples.FormatNumberValue(_detailItem.DifferenceRatio.Value, _detailItem.NumberFormat2)
-                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.ResultE.Statistic, _detailItem.Rounding)
-                    _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.ResultE.ProbLevel, _detailItem.Tolerance)
-                    If _detailItem.ResultE.ProbLevel <> -1.7E+308 Then
-                        If _detailItem.ResultE.ProbLevel < _detailItem.Alpha Then
+                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.ChiSquareTest.Statistic, _detailItem.Rounding)
+                    _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.ChiSquareTest.Probability, _detailItem.Tolerance)
+                    If _detailItem.ChiSquareTest.Probability <> -1.7E+308 Then
+                        If _detailItem.ChiSquareTest.Probability < _detailItem.Alpha Then
                             _rowValues(7) = StringTable.ReadString(202321)
                         Else
                             _rowValues(7) = StringTable.ReadString(202328)
@@ -137,7 +137,7 @@ Partial Public NotInheritable Class Props2corr2014
 
                 ' This footnote goes with the suffix added to the labels of rows A, B and C, so it
                 ' is written only under the same ResultE.Parameter condition.
-                If (_detailItem.ResultE.Parameter <> 0) And (_detailItem.Flag0A Or _detailItem.Flag0B Or _detailItem.Flag0C) Then
+                If (_detailItem.ChiSquareTest.NullValue <> 0) And (_detailItem.Flag0A Or _detailItem.Flag0B Or _detailItem.Flag0C) Then
                     AutoReportModule.AddFooterText(StringTable.ReadString(1302578), 0, _header, 0)
                 End If
                 ' Rows D, F and H share the label 1302557, and each of them is followed by
@@ -174,7 +174,7 @@ Partial Public NotInheritable Class Props2corr2014
                     End Select
                     ' ResultF.Parameter is inserted twice into this line, whereas mode 0 inserts
                     ' ResultG.Parameter.
-                    AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1303189) & _detailItem.ResultF.Parameter & StringTable.ReadString(1303218) & _detailItem.ResultF.Parameter, 0, _header, 3)
+                    AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1303189) & _detailItem.SuperTest.NullValue & StringTable.ReadString(1303218) & _detailItem.SuperTest.NullValue, 0, _header, 3)
                     AutoReportModule.Invoke(StringTable.ReadString(1302395), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(200780), 0, StringTable.ReadString(1106485), 0, StringTable.ReadString(525666), 0, StringTable.ReadString(826242), 0, _header)
                     AutoReportModule.Invoke(StringTable.ReadString(294134), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(834020), 0, StringTable.ReadString(294134), 0, StringTable.ReadString(976452), 0, StringTable.ReadString(1213158), 0, _header)
                     AutoReportModule.Invoke(StringTable.ReadString(1302414), 0, StringTable.ReadString(1302433), 0, StringTable.ReadString(1302438), 0, StringTable.ReadString(1302443), 0, StringTable.ReadString(1140076), 0, StringTable.ReadString(825938), 0, _detailItem.RunLabel & StringTable.ReadString(244240), 0, _header)
@@ -186,11 +186,11 @@ Partial Public NotInheritable Class Props2corr2014
                     _rowValues(2) = ListSamples.FormatNumberValue(_detailItem.ReinforcementRatio.Value, _detailItem.NumberFormat2)
                     _rowValues(3) = ListSamples.FormatNumberValue(_detailItem.ShearRatio.Value, _detailItem.NumberFormat2)
                     _rowValues(4) = ListSamples.FormatNumberValue(_detailItem.DifferenceRatio.Value, _detailItem.NumberFormat2)
-                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.ResultF.Statistic, _detailItem.Rounding)
-                    _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.ResultF.ProbLevel, _detailItem.Tolerance)
+                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.SuperTest.Statistic, _detailItem.Rounding)
+                    _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.SuperTest.Probability, _detailItem.Tolerance)
                     ' As for test D, the decision text comes straight from the result and Alpha is
                     ' not consulted.
-                    _rowValues(7) = _detailItem.ResultF.Decision
+                    _rowValues(7) = _detailItem.SuperTest.Decision
                     AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _header, "", 0)
                 End If
 
@@ -200,9 +200,9 @@ Partial Public NotInheritable Class Props2corr2014
                     _rowValues(2) = ListSamples.FormatNumberValue(_detailItem.ReinforcementRatio.Value, _detailItem.NumberFormat2)
                     _rowValues(3) = ListSamples.FormatNumberValue(_detailItem.ShearRatio.Value, _detailItem.NumberFormat2)
                     _rowValues(4) = ListSamples.FormatNumberValue(_detailItem.DifferenceRatio.Value, _detailItem.NumberFormat2)
-                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.ResultG.Statistic, _detailItem.Rounding)
-                    _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.ResultG.ProbLevel, _detailItem.Tolerance)
-                    _rowValues(7) = _detailItem.ResultG.Decision
+                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.SuperChiSquare.Statistic, _detailItem.Rounding)
+                    _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.SuperChiSquare.Probability, _detailItem.Tolerance)
+                    _rowValues(7) = _detailItem.SuperChiSquare.Decision
                     AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _header, "", 0)
                 End If
 
@@ -231,7 +231,7 @@ Partial Public NotInheritable Class Props2corr2014
                             AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1303257), 0, _header)
                     End Select
                     ' This branch also takes the parameter from ResultF.
-                    AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1303592) & _detailItem.ResultF.Parameter & StringTable.ReadString(1303621) & _detailItem.ResultF.Parameter, 0, _header, 3)
+                    AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1303592) & _detailItem.SuperTest.NullValue & StringTable.ReadString(1303621) & _detailItem.SuperTest.NullValue, 0, _header, 3)
                     AutoReportModule.Invoke(StringTable.ReadString(1302395), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(200780), 0, StringTable.ReadString(1106485), 0, StringTable.ReadString(525666), 0, StringTable.ReadString(826242), 0, _header)
                     AutoReportModule.Invoke(StringTable.ReadString(294134), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(834020), 0, StringTable.ReadString(294134), 0, StringTable.ReadString(976452), 0, StringTable.ReadString(1213158), 0, _header)
                     AutoReportModule.Invoke(StringTable.ReadString(1302414), 0, StringTable.ReadString(1302433), 0, StringTable.ReadString(1302438), 0, StringTable.ReadString(1302443), 0, StringTable.ReadString(1140076), 0, StringTable.ReadString(825938), 0, _detailItem.RunLabel & StringTable.ReadString(244240), 0, _header)
@@ -244,7 +244,7 @@ Partial Public NotInheritable Class Props2corr2014
                     ' The sentinel value is passed through without subtracting it from 1, so the
                     ' row shows the sentinel and an empty decision. Note that the decision here is
                     ' an empty string, not Nothing as in the other modes.
-                    If _detailItem.ResultF.ProbLevel = -1.7E+308 Then
+                    If _detailItem.SuperTest.Probability = -1.7E+308 Then
                         ' _scaleFactor and _titleText are class fields that are overwritten for
                         ' each row. Their values after this method are those of the last row
                         ' written.
@@ -252,7 +252,7 @@ Partial Public NotInheritable Class Props2corr2014
                         _titleText = ""
                     Else
                         ' The comparison is strict. A complement equal to Alpha gives 202328.
-                        _scaleFactor = 1 - _detailItem.ResultF.ProbLevel
+                        _scaleFactor = 1 - _detailItem.SuperTest.Probability
                         If _scaleFactor < _detailItem.Alpha Then
                             _titleText = StringTable.ReadString(202321)
                         Else
@@ -264,18 +264,18 @@ Partial Public NotInheritable Class Props2corr2014
                     _rowValues(2) = ListSamples.FormatNumberValue(_detailItem.ReinforcementRatio.Value, _detailItem.NumberFormat2)
                     _rowValues(3) = ListSamples.FormatNumberValue(_detailItem.ShearRatio.Value, _detailItem.NumberFormat2)
                     _rowValues(4) = ListSamples.FormatNumberValue(_detailItem.DifferenceRatio.Value, _detailItem.NumberFormat2)
-                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.ResultF.Statistic, _detailItem.Rounding)
+                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.SuperTest.Statistic, _detailItem.Rounding)
                     _rowValues(6) = ListSamples.FormatNumberValue(_scaleFactor, _detailItem.Tolerance)
                     _rowValues(7) = _titleText
                     AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _header, "", 0)
                 End If
 
                 If _detailItem.Flag2B <> 0 Then
-                    If _detailItem.ResultG.ProbLevel = -1.7E+308 Then
+                    If _detailItem.SuperChiSquare.Probability = -1.7E+308 Then
                         _scaleFactor = -1.7E+308
                         _titleText = ""
                     Else
-                        _scaleFactor = 1 - _detailItem.ResultG.ProbLevel
+                        _scaleFactor = 1 - _detailItem.SuperChiSquare.Probability
                         If _scaleFactor < _detailItem.Alpha Then
                             _titleText = StringTable.ReadString(202321)
                         Else
@@ -287,7 +287,7 @@ Partial Public NotInheritable Class Props2corr2014
                     _rowValues(2) = ListSamples.FormatNumberValue(_detailItem.ReinforcementRatio.Value, _detailItem.NumberFormat2)
                     _rowValues(3) = ListSamples.FormatNumberValue(_detailItem.ShearRatio.Value, _detailItem.NumberFormat2)
                     _rowValues(4) = ListSamples.FormatNumberValue(_detailItem.DifferenceRatio.Value, _detailItem.NumberFormat2)
-                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.ResultG.Statistic, _detailItem.Rounding)
+                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.SuperChiSquare.Statistic, _detailItem.Rounding)
                     _rowValues(6) = ListSamples.FormatNumberValue(_scaleFactor, _detailItem.Tolerance)
                     _rowValues(7) = _titleText
                     AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _header, "", 0)

@@ -10,7 +10,7 @@ Partial Public NotInheritable Class Props2corr2014
         ' An empty result set adds nothing to the header at all, not even the title.
         If _detailItem.Count <> 0 Then
 
-            RangeText = StringTable.ReadString(1303660) & _detailItem.BoundedRange.LowBound & StringTable.ReadString(1303681) & _detailItem.BoundedRange.UpBound
+            RangeText = StringTable.ReadString(1303660) & _detailItem.DiffEquivalence.LowBound & StringTable.ReadString(1303681) & _detailItem.DiffEquivalence.UpBound
             LabelSuffix = StringTable.ReadString(993689)
 
             AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1303710), 0, _header)
@@ -34,13 +34,13 @@ Partial Public NotInheritable Class Props2corr2014
             _rowValues(1) = StringTable.ReadString(1302557)
             ' The interval uses NumberFormat2, the test statistics use Rounding and the p-values
             ' use Tolerance.
-            _rowValues(2) = ListSamples.FormatNumberValue(_detailItem.BoundedRange.CI.Value, _detailItem.NumberFormat2)
-            _rowValues(3) = ListSamples.FormatNumberValue(_detailItem.TTest.Cdf, _detailItem.Rounding)
-            _rowValues(4) = ListSamples.FormatNumberValue(_detailItem.TTest.PValue, _detailItem.Tolerance)
-            _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.LciTest.Cdf, _detailItem.Rounding)
-            _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.LciTest.PValue, _detailItem.Tolerance)
-            _rowValues(7) = ListSamples.FormatNumberValue(_detailItem.BoundedRange.PValue, _detailItem.Tolerance)
-            _rowValues(8) = _detailItem.BoundedRange.Decision
+            _rowValues(2) = ListSamples.FormatNumberValue(_detailItem.DiffEquivalence.CI.Value, _detailItem.NumberFormat2)
+            _rowValues(3) = ListSamples.FormatNumberValue(_detailItem.NonInfLower.Statistic, _detailItem.Rounding)
+            _rowValues(4) = ListSamples.FormatNumberValue(_detailItem.NonInfLower.Probability, _detailItem.Tolerance)
+            _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.NonInfUpper.Statistic, _detailItem.Rounding)
+            _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.NonInfUpper.Probability, _detailItem.Tolerance)
+            _rowValues(7) = ListSamples.FormatNumberValue(_detailItem.DiffEquivalence.PValue, _detailItem.Tolerance)
+            _rowValues(8) = _detailItem.DiffEquivalence.Decision
 
             AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _rowValues(8), 0, _header, "", 0)
 
