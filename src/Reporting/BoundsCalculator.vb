@@ -665,7 +665,7 @@ Module BoundsCalculator
 		ComputeQuadraticEstimate(Res.Table, Temp, Res.NonInfTest.Statistic, Se1)
 		If Se1 > 0 Then
 			Res.NonInfTest.Probability = 1 - DistributionFunctions.NormalCdf(Res.NonInfTest.Statistic)
-			If Res.NonInfTest.Probability < Res.TestAlpha Then
+			If Res.NonInfTest.Probability < Res.AlphaValue Then
 				Res.NonInfTest.Decision = StringTable.ReadString(202321)
 			Else
 				Res.NonInfTest.Decision = StringTable.ReadString(202328)
@@ -679,7 +679,7 @@ Module BoundsCalculator
 		ComputeQuadraticEstimate(Res.Table, Res.SuperTest.NullValue, Res.SuperTest.Statistic, Se2)
 		If Se2 > 0 Then
 			Res.SuperTest.Probability = DistributionFunctions.NormalCdf(Res.SuperTest.Statistic)
-			If Res.SuperTest.Probability < Res.TestAlpha Then
+			If Res.SuperTest.Probability < Res.AlphaValue Then
 				Res.SuperTest.Decision = StringTable.ReadString(202321)
 			Else
 				Res.SuperTest.Decision = StringTable.ReadString(202328)

@@ -110,14 +110,12 @@ Partial Module ResultHolder
         Public SolveFor As Double
         Public AlphaValue As Double
         Public OneMinusConfidence As Double
-        Public ZValue As Double
         Public ConfidenceLabel As String
         Public PercentFormat As String
         Public AlphaLabel As String
         Public AlphaFormat As String
         Public DoubleAlpha As Double
         Public DoubleAlphaLabel As String
-        Public ZAlpha As Double
         Public Count As Integer
         Public CurrentGroup As Integer
         Public ColumnFormat As Integer
@@ -159,7 +157,6 @@ Partial Module ResultHolder
         Public HypoMethod As Integer
         Public IntervalAlpha As Double
         Public EquivAlpha As Double
-        Public TestAlpha As Double
         Public McNemar As AnalysisModels.HypoType
         Public McNemarCorrected As AnalysisModels.HypoType
         Public ResultC As AnalysisModels.HypoType

@@ -251,7 +251,7 @@ Partial Public NotInheritable Class Props2corr2014
         ' Field 5 holds the confidence as a percent, so 95 becomes 0.05 here and InverseNormal
         ' receives 0.025. Abs keeps ZValue non-negative whichever tail is returned.
         _detailItem.OneMinusConfidence = 1 - SpecialFunctions.ToDouble2(_panelObjects(5).V(0)) / 100
-        _detailItem.ZValue = Math.Abs(DistributionFunctions.NormalQuantile(_detailItem.OneMinusConfidence / 2))
+        _detailItem.IntervalAlpha = Math.Abs(DistributionFunctions.NormalQuantile(_detailItem.OneMinusConfidence / 2))
         ' ZValue and both labels are set before the range checks below, so they already hold
         ' values when those checks reject the input.
         _detailItem.ConfidenceLabel = StringTable.ReadString(50523) & ListSamples.FormatNumberValue(100 * (1 - _detailItem.OneMinusConfidence), _detailItem.PercentFormat) & StringTable.ReadString(29421)
@@ -277,7 +277,7 @@ Partial Public NotInheritable Class Props2corr2014
         End If
         _detailItem.DoubleAlphaLabel = StringTable.ReadString(50523) & ListSamples.FormatNumberValue(100 * (1 - _detailItem.DoubleAlpha), _detailItem.PercentFormat) & StringTable.ReadString(29421)
         ' This is a one-sided critical value taken at alpha itself, not at twice alpha.
-        _detailItem.ZAlpha = Math.Abs(DistributionFunctions.NormalQuantile(_detailItem.AlphaValue))
+        _detailItem.EquivAlpha = Math.Abs(DistributionFunctions.NormalQuantile(_detailItem.AlphaValue))
         _detailItem.DiffEquivalence.Alpha = _detailItem.AlphaValue
         _detailItem.RatioEquivalence.Alpha = _detailItem.AlphaValue
 
