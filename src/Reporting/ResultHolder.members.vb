@@ -144,15 +144,6 @@ Partial Module ResultHolder
         Public Flag99 As Double
         Public TailCheckEnabled As Double
         Public Coefficients(,) As Double
-        Public Effect As TargetSpec
-        Public Profile As TargetSpec
-        Public Section As TargetSpec
-        Public Geometry As TargetSpec
-        Public Target1 As TargetSpec
-        Public Target2 As TargetSpec
-        Public Target3 As TargetSpec
-        Public Target4 As TargetSpec
-        Public Target5 As TargetSpec
         Public Table As Calculation.Cursor2
         Public HypoMethod As Integer
         Public IntervalAlpha As Double

@@ -5,18 +5,6 @@ Partial Module ResultHolder
     Partial Structure ResultSet
 
         ''' <summary>
-        ''' One correlation setting of the two-correlation study: Name2 the correlation, AlphaLevel
-        ''' the significance level, and the Depth, Width2 and Area columns its report row prints.
-        ''' </summary>
-        Public Structure TargetSpec
-            Public AlphaLevel As Double
-            Public Name2 As Double
-            Public Area As Double
-            Public Depth As Double
-            Public Width2 As Double
-        End Structure
-
-        ''' <summary>
         ''' One test of the two correlated proportions: NullValue and Alpha are its inputs; the
         ''' estimate, its standard error, the statistic, its probability and the decision its result.
         ''' </summary>

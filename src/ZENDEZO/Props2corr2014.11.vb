@@ -24,7 +24,7 @@ Partial Public NotInheritable Class Props2corr2014
                     ' _rulers(6).
                     AutoReportModule.ApplyRulerJustifications(_rulers(6), _header)
                     AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1304145), 0, _header)
-                    AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1304238) & CStr(_detailItem.Section.Name2) & StringTable.ReadString(1304263) & CStr(_detailItem.Section.Name2), 0, _header, 3)
+                    AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1304238) & CStr(_detailItem.RatioNonInfTest.NullValue) & StringTable.ReadString(1304263) & CStr(_detailItem.RatioNonInfTest.NullValue), 0, _header, 3)
                     ' Three heading rows with seven columns each, matching the seven values
                     ' written into the data row below.
                     AutoReportModule.Invoke(StringTable.ReadString(1302395), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(200780), 0, StringTable.ReadString(1106485), 0, StringTable.ReadString(525666), 0, StringTable.ReadString(826242), 0, _header)
@@ -42,11 +42,11 @@ Partial Public NotInheritable Class Props2corr2014
                     _rowValues(2) = ListSamples.FormatNumberValue(_detailItem.ReinforcementRatio.Value, _detailItem.NumberFormat2)
                     _rowValues(3) = ListSamples.FormatNumberValue(_detailItem.ShearRatio.Value, _detailItem.NumberFormat2)
                     _rowValues(4) = ListSamples.FormatNumberValue(_detailItem.MomentRatio.Value, _detailItem.NumberFormatUnit)
-                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.Geometry.Depth, _detailItem.Rounding)
-                    _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.Geometry.Width2, _detailItem.Tolerance)
+                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.RatioChiSquare.Statistic, _detailItem.Rounding)
+                    _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.RatioChiSquare.Probability, _detailItem.Tolerance)
                     ' Area is stored as it stands, without passing through FormatNumberValue like
                     ' the other columns.
-                    _rowValues(7) = _detailItem.Geometry.Area
+                    _rowValues(7) = _detailItem.RatioChiSquare.Decision
                     ' The values go in column order 1 to 7 so each lands under its heading.
                     AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _header, "", 0)
                     ' Phase 0 has its own footnote; the other phases share a single footnote
@@ -74,7 +74,7 @@ Partial Public NotInheritable Class Props2corr2014
                         Case 350
                             AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1304425), 0, _header)
                     End Select
-                    AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1304712) & CStr(_detailItem.Profile.Name2) & StringTable.ReadString(1304737) & CStr(_detailItem.Profile.Name2), 0, _header, 3)
+                    AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1304712) & CStr(_detailItem.RatioSuperTest.NullValue) & StringTable.ReadString(1304737) & CStr(_detailItem.RatioSuperTest.NullValue), 0, _header, 3)
                     AutoReportModule.Invoke(StringTable.ReadString(1302395), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(200780), 0, StringTable.ReadString(1106485), 0, StringTable.ReadString(525666), 0, StringTable.ReadString(826242), 0, _header)
                     AutoReportModule.Invoke(StringTable.ReadString(294134), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(850397), 0, StringTable.ReadString(294134), 0, StringTable.ReadString(976452), 0, StringTable.ReadString(1213158), 0, _header)
                     AutoReportModule.Invoke(StringTable.ReadString(1302414), 0, StringTable.ReadString(1302433), 0, StringTable.ReadString(1302438), 0, StringTable.ReadString(1303916), 0, StringTable.ReadString(1140076), 0, StringTable.ReadString(825938), 0, _detailItem.RunLabel & StringTable.ReadString(244240), 0, _header)
@@ -85,9 +85,9 @@ Partial Public NotInheritable Class Props2corr2014
                     _rowValues(2) = ListSamples.FormatNumberValue(_detailItem.ReinforcementRatio.Value, _detailItem.NumberFormat2)
                     _rowValues(3) = ListSamples.FormatNumberValue(_detailItem.ShearRatio.Value, _detailItem.NumberFormat2)
                     _rowValues(4) = ListSamples.FormatNumberValue(_detailItem.MomentRatio.Value, _detailItem.NumberFormatUnit)
-                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.Profile.Depth, _detailItem.Rounding)
-                    _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.Profile.Width2, _detailItem.Tolerance)
-                    _rowValues(7) = _detailItem.Profile.Area
+                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.RatioSuperTest.Statistic, _detailItem.Rounding)
+                    _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.RatioSuperTest.Probability, _detailItem.Tolerance)
+                    _rowValues(7) = _detailItem.RatioSuperTest.Decision
                     AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _header, "", 0)
                     AutoReportModule.AddFooterText(StringTable.ReadString(1302708), 0, _header, 0)
                     AutoReportModule.ApplyKeepTogetherLayout(_header, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
@@ -109,7 +109,7 @@ Partial Public NotInheritable Class Props2corr2014
                         Case 350
                             AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1304772), 0, _header)
                     End Select
-                    AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1305059) & CStr(_detailItem.Section.Name2) & StringTable.ReadString(1305084) & CStr(_detailItem.Section.Name2), 0, _header, 3)
+                    AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1305059) & CStr(_detailItem.RatioNonInfTest.NullValue) & StringTable.ReadString(1305084) & CStr(_detailItem.RatioNonInfTest.NullValue), 0, _header, 3)
                     AutoReportModule.Invoke(StringTable.ReadString(1302395), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(200780), 0, StringTable.ReadString(1106485), 0, StringTable.ReadString(525666), 0, StringTable.ReadString(826242), 0, _header)
                     AutoReportModule.Invoke(StringTable.ReadString(294134), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(121311), 0, StringTable.ReadString(850397), 0, StringTable.ReadString(294134), 0, StringTable.ReadString(976452), 0, StringTable.ReadString(1213158), 0, _header)
                     AutoReportModule.Invoke(StringTable.ReadString(1302414), 0, StringTable.ReadString(1302433), 0, StringTable.ReadString(1302438), 0, StringTable.ReadString(1303916), 0, StringTable.ReadString(1140076), 0, StringTable.ReadString(825938), 0, _detailItem.RunLabel & StringTable.ReadString(244240), 0, _header)
@@ -118,9 +118,9 @@ Partial Public NotInheritable Class Props2corr2014
                     _rowValues(2) = ListSamples.FormatNumberValue(_detailItem.ReinforcementRatio.Value, _detailItem.NumberFormat2)
                     _rowValues(3) = ListSamples.FormatNumberValue(_detailItem.ShearRatio.Value, _detailItem.NumberFormat2)
                     _rowValues(4) = ListSamples.FormatNumberValue(_detailItem.MomentRatio.Value, _detailItem.NumberFormatUnit)
-                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.Section.Depth, _detailItem.Rounding)
-                    _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.Section.Width2, _detailItem.Tolerance)
-                    _rowValues(7) = _detailItem.Section.Area
+                    _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.RatioNonInfTest.Statistic, _detailItem.Rounding)
+                    _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.RatioNonInfTest.Probability, _detailItem.Tolerance)
+                    _rowValues(7) = _detailItem.RatioNonInfTest.Decision
                     AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), 0, _rowValues(5), 0, _rowValues(6), 0, _rowValues(7), 0, _header, "", 0)
                     AutoReportModule.AddFooterText(StringTable.ReadString(1302708), 0, _header, 0)
                     AutoReportModule.ApplyKeepTogetherLayout(_header, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)

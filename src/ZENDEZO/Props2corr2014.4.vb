@@ -50,24 +50,24 @@ Partial Public NotInheritable Class Props2corr2014
         Select Case _totalCount
             Case 339
                 _detailItem.SolveFor = CInt(_panelObjects(469).V(0))
-                _detailItem.Effect.Name2 = SpecialFunctions.ToDouble2(_panelObjects(470).V(0))
+                _detailItem.DiffUpperTest.NullValue = SpecialFunctions.ToDouble2(_panelObjects(470).V(0))
             Case 351
                 Select Case _panelObjects(469).V(0)
                     Case 0
                         _detailItem.SolveFor = 1
-                        _detailItem.Effect.Name2 = SpecialFunctions.ToDouble2(_panelObjects(470).V(0))
+                        _detailItem.DiffUpperTest.NullValue = SpecialFunctions.ToDouble2(_panelObjects(470).V(0))
                     Case 1
                         _detailItem.SolveFor = 2
-                        _detailItem.Effect.Name2 = SpecialFunctions.ToDouble2(_panelObjects(471).V(0))
+                        _detailItem.DiffUpperTest.NullValue = SpecialFunctions.ToDouble2(_panelObjects(471).V(0))
                 End Select
             Case 349
                 Select Case _panelObjects(469).V(0)
                     Case 0
                         _detailItem.SolveFor = 1
-                        _detailItem.Effect.Name2 = SpecialFunctions.ToDouble2(_panelObjects(470).V(0))
+                        _detailItem.DiffUpperTest.NullValue = SpecialFunctions.ToDouble2(_panelObjects(470).V(0))
                     Case 1
                         _detailItem.SolveFor = 2
-                        _detailItem.Effect.Name2 = SpecialFunctions.ToDouble2(_panelObjects(471).V(0))
+                        _detailItem.DiffUpperTest.NullValue = SpecialFunctions.ToDouble2(_panelObjects(471).V(0))
                 End Select
             Case 350
                 _detailItem.SolveFor = 99
@@ -88,7 +88,7 @@ Partial Public NotInheritable Class Props2corr2014
                 _detailItem.Flag2A = 0
                 _detailItem.Flag2B = 0
                 _detailItem.Flag99 = 0
-                If _detailItem.Effect.Name2 >= 1 Or _detailItem.Effect.Name2 <= -1 Then
+                If _detailItem.DiffUpperTest.NullValue >= 1 Or _detailItem.DiffUpperTest.NullValue <= -1 Then
                     _crossTab.FormError = StringTable.ReadString(1300775)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
@@ -102,7 +102,7 @@ Partial Public NotInheritable Class Props2corr2014
                 _detailItem.Flag2A = 0
                 _detailItem.Flag2B = 0
                 _detailItem.Flag99 = 0
-                If _detailItem.Effect.Name2 >= 1 Or _detailItem.Effect.Name2 <= -1 Then
+                If _detailItem.DiffUpperTest.NullValue >= 1 Or _detailItem.DiffUpperTest.NullValue <= -1 Then
                     _crossTab.FormError = StringTable.ReadString(1300775)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
@@ -116,7 +116,7 @@ Partial Public NotInheritable Class Props2corr2014
                 _detailItem.Flag1A = 0
                 _detailItem.Flag1B = 0
                 _detailItem.Flag99 = 0
-                If _detailItem.Effect.Name2 >= 1 Or _detailItem.Effect.Name2 <= -1 Then
+                If _detailItem.DiffUpperTest.NullValue >= 1 Or _detailItem.DiffUpperTest.NullValue <= -1 Then
                     _crossTab.FormError = StringTable.ReadString(1300775)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
@@ -153,8 +153,8 @@ Partial Public NotInheritable Class Props2corr2014
         Select Case _totalCount
             Case 339
                 _detailItem.Phase = CInt(_panelObjects(511).V(0))
-                _detailItem.Profile.Name2 = SpecialFunctions.ToDouble2(_panelObjects(473).V(0))
-                If _detailItem.Profile.Name2 <= 0 Then
+                _detailItem.RatioSuperTest.NullValue = SpecialFunctions.ToDouble2(_panelObjects(473).V(0))
+                If _detailItem.RatioSuperTest.NullValue <= 0 Then
                     _crossTab.FormError = StringTable.ReadString(1301124)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
@@ -163,12 +163,12 @@ Partial Public NotInheritable Class Props2corr2014
                 Select Case _panelObjects(511).V(0)
                     Case 0
                         _detailItem.Phase = 1
-                        _detailItem.Profile.Name2 = SpecialFunctions.ToDouble2(_panelObjects(473).V(0))
+                        _detailItem.RatioSuperTest.NullValue = SpecialFunctions.ToDouble2(_panelObjects(473).V(0))
                     Case 1
                         _detailItem.Phase = 2
-                        _detailItem.Profile.Name2 = SpecialFunctions.ToDouble2(_panelObjects(474).V(0))
+                        _detailItem.RatioSuperTest.NullValue = SpecialFunctions.ToDouble2(_panelObjects(474).V(0))
                 End Select
-                If _detailItem.Profile.Name2 <= 0 Then
+                If _detailItem.RatioSuperTest.NullValue <= 0 Then
                     _crossTab.FormError = StringTable.ReadString(1301124)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
@@ -177,12 +177,12 @@ Partial Public NotInheritable Class Props2corr2014
                 Select Case _panelObjects(511).V(0)
                     Case 0
                         _detailItem.Phase = 1
-                        _detailItem.Profile.Name2 = SpecialFunctions.ToDouble2(_panelObjects(473).V(0))
+                        _detailItem.RatioSuperTest.NullValue = SpecialFunctions.ToDouble2(_panelObjects(473).V(0))
                     Case 1
                         _detailItem.Phase = 2
-                        _detailItem.Profile.Name2 = SpecialFunctions.ToDouble2(_panelObjects(474).V(0))
+                        _detailItem.RatioSuperTest.NullValue = SpecialFunctions.ToDouble2(_panelObjects(474).V(0))
                 End Select
-                If _detailItem.Profile.Name2 <= 0 Then
+                If _detailItem.RatioSuperTest.NullValue <= 0 Then
                     _crossTab.FormError = StringTable.ReadString(1301124)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
@@ -230,23 +230,23 @@ Partial Public NotInheritable Class Props2corr2014
 
         ' Every target shares the single effect value and alpha, while Section and Geometry take
         ' the profile value.
-        _detailItem.Target1.Name2 = _detailItem.Effect.Name2
-        _detailItem.Target2.Name2 = _detailItem.Effect.Name2
-        _detailItem.Target3.Name2 = _detailItem.Effect.Name2
-        _detailItem.Target4.Name2 = _detailItem.Effect.Name2
-        _detailItem.Target5.Name2 = _detailItem.Effect.Name2
+        _detailItem.DiffLowerTest.NullValue = _detailItem.DiffUpperTest.NullValue
+        _detailItem.ChiSquareTest.NullValue = _detailItem.DiffUpperTest.NullValue
+        _detailItem.NonInfTest.NullValue = _detailItem.DiffUpperTest.NullValue
+        _detailItem.SuperTest.NullValue = _detailItem.DiffUpperTest.NullValue
+        _detailItem.SuperChiSquare.NullValue = _detailItem.DiffUpperTest.NullValue
         _detailItem.AlphaValue = SpecialFunctions.ToDouble2(_panelObjects(6).V(0))
-        _detailItem.Effect.AlphaLevel = _detailItem.AlphaValue
-        _detailItem.Target1.AlphaLevel = _detailItem.AlphaValue
-        _detailItem.Target5.AlphaLevel = _detailItem.AlphaValue
-        _detailItem.Target4.AlphaLevel = _detailItem.AlphaValue
-        _detailItem.Target2.AlphaLevel = _detailItem.AlphaValue
-        _detailItem.Target3.AlphaLevel = _detailItem.AlphaValue
-        _detailItem.Profile.AlphaLevel = _detailItem.AlphaValue
-        _detailItem.Section.AlphaLevel = _detailItem.AlphaValue
-        _detailItem.Geometry.AlphaLevel = _detailItem.AlphaValue
-        _detailItem.Section.Name2 = _detailItem.Profile.Name2
-        _detailItem.Geometry.Name2 = _detailItem.Profile.Name2
+        _detailItem.DiffUpperTest.Alpha = _detailItem.AlphaValue
+        _detailItem.DiffLowerTest.Alpha = _detailItem.AlphaValue
+        _detailItem.SuperChiSquare.Alpha = _detailItem.AlphaValue
+        _detailItem.SuperTest.Alpha = _detailItem.AlphaValue
+        _detailItem.ChiSquareTest.Alpha = _detailItem.AlphaValue
+        _detailItem.NonInfTest.Alpha = _detailItem.AlphaValue
+        _detailItem.RatioSuperTest.Alpha = _detailItem.AlphaValue
+        _detailItem.RatioNonInfTest.Alpha = _detailItem.AlphaValue
+        _detailItem.RatioChiSquare.Alpha = _detailItem.AlphaValue
+        _detailItem.RatioNonInfTest.NullValue = _detailItem.RatioSuperTest.NullValue
+        _detailItem.RatioChiSquare.NullValue = _detailItem.RatioSuperTest.NullValue
 
         ' Field 5 holds the confidence as a percent, so 95 becomes 0.05 here and InverseNormal
         ' receives 0.025. Abs keeps ZValue non-negative whichever tail is returned.
