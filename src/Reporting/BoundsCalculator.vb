@@ -518,12 +518,12 @@ Module BoundsCalculator
 		Dim Se2 As Double
 		Dim Method As Integer = 0
 		Dim Temp As Double = Res.Table.CellB + Res.Table.CellC
-		IntervalCalculator.ComputeSingleProportionLimits(Method, Res.Table.CellB, Temp, Res.Alpha, Work, Res.ExactCI)
+		IntervalCalculator.ComputeSingleProportionLimits(Method, Res.Table.CellB, Temp, Res.OneMinusConfidence, Work, Res.ExactCI)
 		Method = 0
-		' Res.Alpha is a probability here, unlike the z values passed to ComputeLimits.
-		ComputeLogRatioBounds(Method, Res.Table.CellB, Res.Table.CellC, Res.Alpha, Res.OddsRatioExact)
+		' Res.OneMinusConfidence is a probability here, unlike the z values passed to ComputeLimits.
+		ComputeLogRatioBounds(Method, Res.Table.CellB, Res.Table.CellC, Res.OneMinusConfidence, Res.OddsRatioExact)
 		Method = 1
-		ComputeLogRatioBounds(Method, Res.Table.CellB, Res.Table.CellC, Res.Alpha, Res.OddsRatioLog)
+		ComputeLogRatioBounds(Method, Res.Table.CellB, Res.Table.CellC, Res.OneMinusConfidence, Res.OddsRatioLog)
 		' The exact interval and odds ratios above are computed even for an empty table. All later
 		' outputs keep their previous values.
 		If Res.Table.N <= 0 Then Exit Sub

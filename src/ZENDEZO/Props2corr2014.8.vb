@@ -55,7 +55,7 @@ Partial Public NotInheritable Class Props2corr2014
                     If _detailItem.McNemar.Prob <> -1.7E+308 Then
                         ' The comparison is strict. With Prob 0.05 and Alpha 0.05 the row gets
                         ' 202328, not 202321.
-                        If _detailItem.McNemar.Prob < _detailItem.Alpha Then
+                        If _detailItem.McNemar.Prob < _detailItem.AlphaValue Then
                             _rowValues(7) = StringTable.ReadString(202321)
                         Else
                             _rowValues(7) = StringTable.ReadString(202328)
@@ -73,7 +73,7 @@ Partial Public NotInheritable Class Props2corr2014
                     _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.McNemarCorrected.Ts, _detailItem.Rounding)
                     _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.McNemarCorrected.Prob, _detailItem.Tolerance)
                     If _detailItem.McNemarCorrected.Prob <> -1.7E+308 Then
-                        If _detailItem.McNemarCorrected.Prob < _detailItem.Alpha Then
+                        If _detailItem.McNemarCorrected.Prob < _detailItem.AlphaValue Then
                             _rowValues(7) = StringTable.ReadString(202321)
                         Else
                             _rowValues(7) = StringTable.ReadString(202328)
@@ -93,7 +93,7 @@ Partial Public NotInheritable Class Props2corr2014
                     _rowValues(5) = ""
                     _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.ResultC.Prob, _detailItem.Tolerance)
                     If _detailItem.ResultC.Prob <> -1.7E+308 Then
-                        If _detailItem.ResultC.Prob < _detailItem.Alpha Then
+                        If _detailItem.ResultC.Prob < _detailItem.AlphaValue Then
                             _rowValues(7) = StringTable.ReadString(202321)
                         Else
                             _rowValues(7) = StringTable.ReadString(202328)
@@ -126,7 +126,7 @@ Partial Public NotInheritable Class Props2corr2014
                     _rowValues(5) = ListSamples.FormatNumberValue(_detailItem.ChiSquareTest.Statistic, _detailItem.Rounding)
                     _rowValues(6) = ListSamples.FormatNumberValue(_detailItem.ChiSquareTest.Probability, _detailItem.Tolerance)
                     If _detailItem.ChiSquareTest.Probability <> -1.7E+308 Then
-                        If _detailItem.ChiSquareTest.Probability < _detailItem.Alpha Then
+                        If _detailItem.ChiSquareTest.Probability < _detailItem.AlphaValue Then
                             _rowValues(7) = StringTable.ReadString(202321)
                         Else
                             _rowValues(7) = StringTable.ReadString(202328)
@@ -253,7 +253,7 @@ Partial Public NotInheritable Class Props2corr2014
                     Else
                         ' The comparison is strict. A complement equal to Alpha gives 202328.
                         _scaleFactor = 1 - _detailItem.SuperTest.Probability
-                        If _scaleFactor < _detailItem.Alpha Then
+                        If _scaleFactor < _detailItem.AlphaValue Then
                             _titleText = StringTable.ReadString(202321)
                         Else
                             _titleText = StringTable.ReadString(202328)
@@ -276,7 +276,7 @@ Partial Public NotInheritable Class Props2corr2014
                         _titleText = ""
                     Else
                         _scaleFactor = 1 - _detailItem.SuperChiSquare.Probability
-                        If _scaleFactor < _detailItem.Alpha Then
+                        If _scaleFactor < _detailItem.AlphaValue Then
                             _titleText = StringTable.ReadString(202321)
                         Else
                             _titleText = StringTable.ReadString(202328)
