@@ -16,10 +16,10 @@ Partial Public NotInheritable Class Props2corr2014
         _detailItem.Cell22 = _options.Inputs.P22
         ' The checks below test this Coefficients copy. The top-level cells hold the same four
         ' values.
-        _detailItem.Cell11 = _options.Inputs.P11
-        _detailItem.Cell12 = _options.Inputs.P12
-        _detailItem.Cell21 = _options.Inputs.P21
-        _detailItem.Cell22 = _options.Inputs.P22
+        _detailItem.Table.CellA = _options.Inputs.P11
+        _detailItem.Table.CellB = _options.Inputs.P12
+        _detailItem.Table.CellC = _options.Inputs.P21
+        _detailItem.Table.CellD = _options.Inputs.P22
         If _detailItem.Cell11 < 0 Or _detailItem.Cell12 < 0 Or _detailItem.Cell21 < 0 Or _detailItem.Cell22 < 0 Then
             _crossTab.FormError = StringTable.ReadString(1036429)
             _crossTab.ErrorFlag = 1
@@ -50,24 +50,24 @@ Partial Public NotInheritable Class Props2corr2014
         Select Case _totalCount
             Case 339
                 _detailItem.SolveFor = CInt(_panelObjects(469).V(0))
-                _detailItem.Effect.Name2 = SpecialFunctions.ToDouble2(_panelObjects(470).V(0))
+                _detailItem.DiffUpperTest.NullValue = SpecialFunctions.ToDouble2(_panelObjects(470).V(0))
             Case 351
                 Select Case _panelObjects(469).V(0)
                     Case 0
                         _detailItem.SolveFor = 1
-                        _detailItem.Effect.Name2 = SpecialFunctions.ToDouble2(_panelObjects(470).V(0))
+                        _detailItem.DiffUpperTest.NullValue = SpecialFunctions.ToDouble2(_panelObjects(470).V(0))
                     Case 1
                         _detailItem.SolveFor = 2
-                        _detailItem.Effect.Name2 = SpecialFunctions.ToDouble2(_panelObjects(471).V(0))
+                        _detailItem.DiffUpperTest.NullValue = SpecialFunctions.ToDouble2(_panelObjects(471).V(0))
                 End Select
             Case 349
                 Select Case _panelObjects(469).V(0)
                     Case 0
                         _detailItem.SolveFor = 1
-                        _detailItem.Effect.Name2 = SpecialFunctions.ToDouble2(_panelObjects(470).V(0))
+                        _detailItem.DiffUpperTest.NullValue = SpecialFunctions.ToDouble2(_panelObjects(470).V(0))
                     Case 1
                         _detailItem.SolveFor = 2
-                        _detailItem.Effect.Name2 = SpecialFunctions.ToDouble2(_panelObjects(471).V(0))
+                        _detailItem.DiffUpperTest.NullValue = SpecialFunctions.ToDouble2(_panelObjects(471).V(0))
                 End Select
             Case 350
                 _detailItem.SolveFor = 99
@@ -88,7 +88,7 @@ Partial Public NotInheritable Class Props2corr2014
                 _detailItem.Flag2A = 0
                 _detailItem.Flag2B = 0
                 _detailItem.Flag99 = 0
-                If _detailItem.Effect.Name2 >= 1 Or _detailItem.Effect.Name2 <= -1 Then
+                If _detailItem.DiffUpperTest.NullValue >= 1 Or _detailItem.DiffUpperTest.NullValue <= -1 Then
                     _crossTab.FormError = StringTable.ReadString(1300775)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
@@ -102,7 +102,7 @@ Partial Public NotInheritable Class Props2corr2014
                 _detailItem.Flag2A = 0
                 _detailItem.Flag2B = 0
                 _detailItem.Flag99 = 0
-                If _detailItem.Effect.Name2 >= 1 Or _detailItem.Effect.Name2 <= -1 Then
+                If _detailItem.DiffUpperTest.NullValue >= 1 Or _detailItem.DiffUpperTest.NullValue <= -1 Then
                     _crossTab.FormError = StringTable.ReadString(1300775)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
@@ -116,7 +116,7 @@ Partial Public NotInheritable Class Props2corr2014
                 _detailItem.Flag1A = 0
                 _detailItem.Flag1B = 0
                 _detailItem.Flag99 = 0
-                If _detailItem.Effect.Name2 >= 1 Or _detailItem.Effect.Name2 <= -1 Then
+                If _detailItem.DiffUpperTest.NullValue >= 1 Or _detailItem.DiffUpperTest.NullValue <= -1 Then
                     _crossTab.FormError = StringTable.ReadString(1300775)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
@@ -133,14 +133,14 @@ Partial Public NotInheritable Class Props2corr2014
                 ' Abs makes the upper bound positive, and it must then lie strictly between 0 and
                 ' 1. The lower bound has no Abs and must lie strictly between -1 and 0. For
                 ' example, 0.4 and -0.3 pass.
-                _detailItem.BoundedRange.UpBound = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(487).V(0)))
-                If _detailItem.BoundedRange.UpBound >= 1 Or _detailItem.BoundedRange.UpBound <= 0 Then
+                _detailItem.DiffEquivalence.UpBound = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(487).V(0)))
+                If _detailItem.DiffEquivalence.UpBound >= 1 Or _detailItem.DiffEquivalence.UpBound <= 0 Then
                     _crossTab.FormError = StringTable.ReadString(1300874)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
                 End If
-                _detailItem.BoundedRange.LowBound = SpecialFunctions.ToDouble2(_panelObjects(488).V(0))
-                If _detailItem.BoundedRange.LowBound >= 0 Or _detailItem.BoundedRange.LowBound <= -1 Then
+                _detailItem.DiffEquivalence.LowBound = SpecialFunctions.ToDouble2(_panelObjects(488).V(0))
+                If _detailItem.DiffEquivalence.LowBound >= 0 Or _detailItem.DiffEquivalence.LowBound <= -1 Then
                     _crossTab.FormError = StringTable.ReadString(1300997)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
@@ -153,8 +153,8 @@ Partial Public NotInheritable Class Props2corr2014
         Select Case _totalCount
             Case 339
                 _detailItem.Phase = CInt(_panelObjects(511).V(0))
-                _detailItem.Profile.Name2 = SpecialFunctions.ToDouble2(_panelObjects(473).V(0))
-                If _detailItem.Profile.Name2 <= 0 Then
+                _detailItem.RatioSuperTest.NullValue = SpecialFunctions.ToDouble2(_panelObjects(473).V(0))
+                If _detailItem.RatioSuperTest.NullValue <= 0 Then
                     _crossTab.FormError = StringTable.ReadString(1301124)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
@@ -163,12 +163,12 @@ Partial Public NotInheritable Class Props2corr2014
                 Select Case _panelObjects(511).V(0)
                     Case 0
                         _detailItem.Phase = 1
-                        _detailItem.Profile.Name2 = SpecialFunctions.ToDouble2(_panelObjects(473).V(0))
+                        _detailItem.RatioSuperTest.NullValue = SpecialFunctions.ToDouble2(_panelObjects(473).V(0))
                     Case 1
                         _detailItem.Phase = 2
-                        _detailItem.Profile.Name2 = SpecialFunctions.ToDouble2(_panelObjects(474).V(0))
+                        _detailItem.RatioSuperTest.NullValue = SpecialFunctions.ToDouble2(_panelObjects(474).V(0))
                 End Select
-                If _detailItem.Profile.Name2 <= 0 Then
+                If _detailItem.RatioSuperTest.NullValue <= 0 Then
                     _crossTab.FormError = StringTable.ReadString(1301124)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
@@ -177,12 +177,12 @@ Partial Public NotInheritable Class Props2corr2014
                 Select Case _panelObjects(511).V(0)
                     Case 0
                         _detailItem.Phase = 1
-                        _detailItem.Profile.Name2 = SpecialFunctions.ToDouble2(_panelObjects(473).V(0))
+                        _detailItem.RatioSuperTest.NullValue = SpecialFunctions.ToDouble2(_panelObjects(473).V(0))
                     Case 1
                         _detailItem.Phase = 2
-                        _detailItem.Profile.Name2 = SpecialFunctions.ToDouble2(_panelObjects(474).V(0))
+                        _detailItem.RatioSuperTest.NullValue = SpecialFunctions.ToDouble2(_panelObjects(474).V(0))
                 End Select
-                If _detailItem.Profile.Name2 <= 0 Then
+                If _detailItem.RatioSuperTest.NullValue <= 0 Then
                     _crossTab.FormError = StringTable.ReadString(1301124)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
@@ -214,14 +214,14 @@ Partial Public NotInheritable Class Props2corr2014
                 _detailItem.TailCheckEnabled = CInt(_panelObjects(492).V(0))
                 ' After Abs the tail upper bound must exceed 1 and the lower bound must be below
                 ' 1. For example, 2.5 and 0.8 pass.
-                _detailItem.TailBoundedRange.UpBound = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(490).V(0)))
-                If _detailItem.TailBoundedRange.UpBound <= 1 Then
+                _detailItem.RatioEquivalence.UpBound = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(490).V(0)))
+                If _detailItem.RatioEquivalence.UpBound <= 1 Then
                     _crossTab.FormError = StringTable.ReadString(1301215)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
                 End If
-                _detailItem.TailBoundedRange.LowBound = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(491).V(0)))
-                If _detailItem.TailBoundedRange.LowBound >= 1 Then
+                _detailItem.RatioEquivalence.LowBound = Math.Abs(SpecialFunctions.ToDouble2(_panelObjects(491).V(0)))
+                If _detailItem.RatioEquivalence.LowBound >= 1 Then
                     _crossTab.FormError = StringTable.ReadString(1301302)
                     _crossTab.ErrorFlag = 1
                     Exit Sub
@@ -230,28 +230,28 @@ Partial Public NotInheritable Class Props2corr2014
 
         ' Every target shares the single effect value and alpha, while Section and Geometry take
         ' the profile value.
-        _detailItem.Target1.Name2 = _detailItem.Effect.Name2
-        _detailItem.Target2.Name2 = _detailItem.Effect.Name2
-        _detailItem.Target3.Name2 = _detailItem.Effect.Name2
-        _detailItem.Target4.Name2 = _detailItem.Effect.Name2
-        _detailItem.Target5.Name2 = _detailItem.Effect.Name2
+        _detailItem.DiffLowerTest.NullValue = _detailItem.DiffUpperTest.NullValue
+        _detailItem.ChiSquareTest.NullValue = _detailItem.DiffUpperTest.NullValue
+        _detailItem.NonInfTest.NullValue = _detailItem.DiffUpperTest.NullValue
+        _detailItem.SuperTest.NullValue = _detailItem.DiffUpperTest.NullValue
+        _detailItem.SuperChiSquare.NullValue = _detailItem.DiffUpperTest.NullValue
         _detailItem.AlphaValue = SpecialFunctions.ToDouble2(_panelObjects(6).V(0))
-        _detailItem.Effect.AlphaLevel = _detailItem.AlphaValue
-        _detailItem.Target1.AlphaLevel = _detailItem.AlphaValue
-        _detailItem.Target5.AlphaLevel = _detailItem.AlphaValue
-        _detailItem.Target4.AlphaLevel = _detailItem.AlphaValue
-        _detailItem.Target2.AlphaLevel = _detailItem.AlphaValue
-        _detailItem.Target3.AlphaLevel = _detailItem.AlphaValue
-        _detailItem.Profile.AlphaLevel = _detailItem.AlphaValue
-        _detailItem.Section.AlphaLevel = _detailItem.AlphaValue
-        _detailItem.Geometry.AlphaLevel = _detailItem.AlphaValue
-        _detailItem.Section.Name2 = _detailItem.Profile.Name2
-        _detailItem.Geometry.Name2 = _detailItem.Profile.Name2
+        _detailItem.DiffUpperTest.Alpha = _detailItem.AlphaValue
+        _detailItem.DiffLowerTest.Alpha = _detailItem.AlphaValue
+        _detailItem.SuperChiSquare.Alpha = _detailItem.AlphaValue
+        _detailItem.SuperTest.Alpha = _detailItem.AlphaValue
+        _detailItem.ChiSquareTest.Alpha = _detailItem.AlphaValue
+        _detailItem.NonInfTest.Alpha = _detailItem.AlphaValue
+        _detailItem.RatioSuperTest.Alpha = _detailItem.AlphaValue
+        _detailItem.RatioNonInfTest.Alpha = _detailItem.AlphaValue
+        _detailItem.RatioChiSquare.Alpha = _detailItem.AlphaValue
+        _detailItem.RatioNonInfTest.NullValue = _detailItem.RatioSuperTest.NullValue
+        _detailItem.RatioChiSquare.NullValue = _detailItem.RatioSuperTest.NullValue
 
         ' Field 5 holds the confidence as a percent, so 95 becomes 0.05 here and InverseNormal
         ' receives 0.025. Abs keeps ZValue non-negative whichever tail is returned.
         _detailItem.OneMinusConfidence = 1 - SpecialFunctions.ToDouble2(_panelObjects(5).V(0)) / 100
-        _detailItem.ZValue = Math.Abs(DistributionFunctions.NormalQuantile(_detailItem.OneMinusConfidence / 2))
+        _detailItem.IntervalAlpha = Math.Abs(DistributionFunctions.NormalQuantile(_detailItem.OneMinusConfidence / 2))
         ' ZValue and both labels are set before the range checks below, so they already hold
         ' values when those checks reject the input.
         _detailItem.ConfidenceLabel = StringTable.ReadString(50523) & ListSamples.FormatNumberValue(100 * (1 - _detailItem.OneMinusConfidence), _detailItem.PercentFormat) & StringTable.ReadString(29421)
@@ -277,9 +277,9 @@ Partial Public NotInheritable Class Props2corr2014
         End If
         _detailItem.DoubleAlphaLabel = StringTable.ReadString(50523) & ListSamples.FormatNumberValue(100 * (1 - _detailItem.DoubleAlpha), _detailItem.PercentFormat) & StringTable.ReadString(29421)
         ' This is a one-sided critical value taken at alpha itself, not at twice alpha.
-        _detailItem.ZAlpha = Math.Abs(DistributionFunctions.NormalQuantile(_detailItem.AlphaValue))
-        _detailItem.BoundedRange.Alpha = _detailItem.AlphaValue
-        _detailItem.TailBoundedRange.Alpha = _detailItem.AlphaValue
+        _detailItem.EquivAlpha = Math.Abs(DistributionFunctions.NormalQuantile(_detailItem.AlphaValue))
+        _detailItem.DiffEquivalence.Alpha = _detailItem.AlphaValue
+        _detailItem.RatioEquivalence.Alpha = _detailItem.AlphaValue
 
     End Sub
 
