@@ -240,7 +240,7 @@ Namespace Reporting
             NumberParser2.InitializeGradients()
             NumberParser2.InitializeCodeTables()
             NumberParser2.InitializeLineTheme()
-            NumberParser2.InitializeFillPatterns()
+            NumberParser2.PopulateHueTables()
 
             RangeSolver.ShowWaitCursor()
             ' LoadSettings branches on CurrentProjectInfo.License, so it runs after the licence
