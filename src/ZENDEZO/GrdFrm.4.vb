@@ -191,7 +191,7 @@ Partial Public NotInheritable Class GrdFrm
         End If
         ProcDataHelpers.UpdateAutoRecoverTimer()
         ComplianceUpdater.Update()
-        GlobalSettings.CurrentLicenseInfo.ErrorLog.Flush()
+        ErrorCodes.FlushErrors()
     End Sub
 
     Private Sub KeepHelperTopMost(sender As Object, e As EventArgs) Handles Me.Activated
