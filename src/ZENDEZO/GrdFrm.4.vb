@@ -190,7 +190,7 @@ Partial Public NotInheritable Class GrdFrm
             ProcDataHelpers.HandleRecoveryCommand(0)
         End If
         ProcDataHelpers.UpdateAutoRecoverTimer()
-        ComplianceUpdater.Update()
+        ComplianceUpdater.RunComplianceCheckAsync()
         ErrorCodes.FlushErrors()
     End Sub
 
