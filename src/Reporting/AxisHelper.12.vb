@@ -12,7 +12,7 @@ Partial Module AxisHelper
         Dim result As LegendStructures.FillFormatStructure
         ' The index is resolved from fills alone and reused for lines, lines2, lines3 and symbols,
         ' so those must hold at least as many groups as fills.
-        Dim index As Integer = CycleGroupIndex(fills.GroupIndex, fills.NumGroups)
+        Dim index As Integer = GroupNum(fills.GroupIndex, fills.NumGroups)
         Select Case fills.FormatSource
             Case ZENDEZO.Enums._ObjectFormatSource.Group
                 result = CType(fills.Group(GlobalSettings.DefaultEndIndex).Clone(), LegendStructures.FillFormatStructure)
@@ -56,7 +56,7 @@ Partial Module AxisHelper
     ''' </summary>
     Friend Function SelectFillFormat(ByVal fills As LegendStructures.FillGroupsStructure, ByVal lines As LegendStructures.LineGroupsStructure, ByVal symbols As LegendStructures.SymbolGroupsStructure) As LegendStructures.FillFormatStructure
         Dim result As LegendStructures.FillFormatStructure
-        Dim index As Integer = CycleGroupIndex(fills.GroupIndex, fills.NumGroups)
+        Dim index As Integer = GroupNum(fills.GroupIndex, fills.NumGroups)
         Select Case fills.FormatSource
             Case ZENDEZO.Enums._ObjectFormatSource.Group
                 result = CType(fills.Group(GlobalSettings.DefaultEndIndex).Clone(), LegendStructures.FillFormatStructure)
@@ -89,7 +89,7 @@ Partial Module AxisHelper
     ''' </summary>
     Friend Function SelectFillFormat(ByVal fills As LegendStructures.FillGroupsStructure, ByVal symbols As LegendStructures.SymbolGroupsStructure) As LegendStructures.FillFormatStructure
         Dim result As LegendStructures.FillFormatStructure
-        Dim index As Integer = CycleGroupIndex(fills.GroupIndex, fills.NumGroups)
+        Dim index As Integer = GroupNum(fills.GroupIndex, fills.NumGroups)
         Select Case fills.FormatSource
             Case ZENDEZO.Enums._ObjectFormatSource.Group
                 result = CType(fills.Group(GlobalSettings.DefaultEndIndex).Clone(), LegendStructures.FillFormatStructure)
@@ -115,7 +115,7 @@ Partial Module AxisHelper
     ''' </summary>
     Friend Function SelectFillFormat(ByVal fills As LegendStructures.FillGroupsStructure, ByVal fills2 As LegendStructures.FillGroupsStructure) As LegendStructures.FillFormatStructure
         Dim result As LegendStructures.FillFormatStructure
-        Dim index As Integer = CycleGroupIndex(fills.GroupIndex, fills.NumGroups)
+        Dim index As Integer = GroupNum(fills.GroupIndex, fills.NumGroups)
         Select Case fills.FormatSource
             Case ZENDEZO.Enums._ObjectFormatSource.Group
                 result = CType(fills.Group(GlobalSettings.DefaultEndIndex).Clone(), LegendStructures.FillFormatStructure)
@@ -142,7 +142,7 @@ Partial Module AxisHelper
     ''' </summary>
     Friend Function SelectFillFormat(ByVal fills As LegendStructures.FillGroupsStructure) As LegendStructures.FillFormatStructure
         Dim result As LegendStructures.FillFormatStructure
-        Dim index As Integer = CycleGroupIndex(fills.GroupIndex, fills.NumGroups)
+        Dim index As Integer = GroupNum(fills.GroupIndex, fills.NumGroups)
         Select Case fills.FormatSource
             Case ZENDEZO.Enums._ObjectFormatSource.Group
                 result = CType(fills.Group(GlobalSettings.DefaultEndIndex).Clone(), LegendStructures.FillFormatStructure)

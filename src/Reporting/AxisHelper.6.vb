@@ -390,7 +390,7 @@ Namespace Reporting
         Friend Function ResolveLineFormat(ByVal BaseStruct As LineGroupsStructure, ByVal FormatStruct As LineGroupsStructure) As LineStructure
             Dim iGrp As Integer
 
-            iGrp = CycleGroupIndex(BaseStruct.Grp, BaseStruct.NumGroups)
+            iGrp = GroupNum(BaseStruct.Grp, BaseStruct.NumGroups)
 
             Dim TheLineStruct As LineStructure
 
@@ -426,7 +426,7 @@ Namespace Reporting
         Friend Function ResolveLineFormat(ByVal BaseStruct As LineGroupsStructure, ByVal FormatStruct As LineGroupsStructure, ByVal FrameFormat As LineGroupsStructure) As LineStructure
             Dim iGrp As Integer
 
-            iGrp = CycleGroupIndex(BaseStruct.Grp, BaseStruct.NumGroups)
+            iGrp = GroupNum(BaseStruct.Grp, BaseStruct.NumGroups)
 
             Dim TheLineStruct As LineStructure
 
@@ -476,7 +476,7 @@ Namespace Reporting
         Friend Function ResolveLineFormat(ByVal BaseStruct As LineGroupsStructure, ByVal SymbolStruct As SymbolGroupsStructure) As LineStructure
             Dim iGrp As Integer
 
-            iGrp = CycleGroupIndex(BaseStruct.Grp, BaseStruct.NumGroups)
+            iGrp = GroupNum(BaseStruct.Grp, BaseStruct.NumGroups)
 
             Dim TheLineStruct As LineStructure
 

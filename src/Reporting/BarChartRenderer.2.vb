@@ -189,9 +189,9 @@ Partial Module BarChartRenderer
                 If posSum <> -1.7E+308 Then prevPosSum = posSum
                 If negSum <> -1.7E+308 Then prevNegSum = negSum
                 dataIndex = chart.BoxData.iGroup(groupIndex, subgroup)
-                dataFill = AxisHelper.CycleGroupIndex(dataIndex, 100)
-                groupFill = AxisHelper.CycleGroupIndex(groupIndex, 100)
-                fillGroup = AxisHelper.CycleGroupIndex(subgroup, 100)
+                dataFill = AxisHelper.GroupNum(dataIndex, 100)
+                groupFill = AxisHelper.GroupNum(groupIndex, 100)
+                fillGroup = AxisHelper.GroupNum(subgroup, 100)
                 ' With one factor, colours follow the group rather than the subgroup.
                 If chart.NumFactors = 1 Then fillGroup = groupFill
                 Select Case chart.BarS.Stack
@@ -499,7 +499,7 @@ Partial Module BarChartRenderer
                     If inRange Then
                         ' With one factor, the symbol colour follows the first grouping; otherwise
                         ' it follows the second.
-                        If chart.NumFactors = 1 Then fillGroup = AxisHelper.CycleGroupIndex(grp1, 100) Else fillGroup = AxisHelper.CycleGroupIndex(grp2, 100)
+                        If chart.NumFactors = 1 Then fillGroup = AxisHelper.GroupNum(grp1, 100) Else fillGroup = AxisHelper.GroupNum(grp2, 100)
                         AxisHelper.DrawSymbolGroup(fillGroup, chart.BarS.SymGroups, chart.BarS.FillGroups, symbolX, symbolY, chart.Meta, canvas)
                     End If
                 End If

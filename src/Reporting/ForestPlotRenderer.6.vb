@@ -142,9 +142,9 @@ Namespace Reporting
 					Count = Count + 1
 					J1 = Y2
 					NMean = Count
-					CW = AxisHelper.CycleGroupIndex(NMean, 100)
-					D = AxisHelper.CycleGroupIndex(S(Count), 100)
-					MGroup = AxisHelper.CycleGroupIndex(K, 100)
+					CW = AxisHelper.GroupNum(NMean, 100)
+					D = AxisHelper.GroupNum(S(Count), 100)
+					MGroup = AxisHelper.GroupNum(K, 100)
 					If PD.NumFactors = 1 Then MGroup = D
 					Select Case PD.BarS.Stack
 						Case 1

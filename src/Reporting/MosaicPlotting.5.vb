@@ -145,9 +145,9 @@ Partial Module MosaicPlotting
                 GrpNo = e.MPD.iGroup(Looper1, Looper2, 0, 0)
                 Select Case e.MPD.LegendFactorNo
                     Case 1
-                        FillNo = AxisHelper.CycleGroupIndex(Looper1, 100)
+                        FillNo = AxisHelper.GroupNum(Looper1, 100)
                     Case 2
-                        FillNo = AxisHelper.CycleGroupIndex(Looper2, 100)
+                        FillNo = AxisHelper.GroupNum(Looper2, 100)
                 End Select
 
                 ' Width is reused here as the column's count. A zero count is replaced by 1, so an
@@ -452,11 +452,11 @@ Partial Module MosaicPlotting
                             ' Any LegendFactorNo other than 1, 2 or 3 leaves FillNo at its
                             ' previous value.
                             Case 1
-                                FillNo = AxisHelper.CycleGroupIndex(Looper1, 100)
+                                FillNo = AxisHelper.GroupNum(Looper1, 100)
                             Case 2
-                                FillNo = AxisHelper.CycleGroupIndex(Looper2, 100)
+                                FillNo = AxisHelper.GroupNum(Looper2, 100)
                             Case 3
-                                FillNo = AxisHelper.CycleGroupIndex(Looper3, 100)
+                                FillNo = AxisHelper.GroupNum(Looper3, 100)
                         End Select
 
                         'draw the clusters

@@ -252,13 +252,13 @@ Partial Module MosaicPlotting
                             ' previous cell, or 0 for the first one.
                             Select Case Mosaic.MPD.LegendFactorNo
                                 Case 1
-                                    ColorNum = AxisHelper.CycleGroupIndex(Grp1, 100)
+                                    ColorNum = AxisHelper.GroupNum(Grp1, 100)
                                 Case 2
-                                    ColorNum = AxisHelper.CycleGroupIndex(Grp2, 100)
+                                    ColorNum = AxisHelper.GroupNum(Grp2, 100)
                                 Case 3
-                                    ColorNum = AxisHelper.CycleGroupIndex(Grp3, 100)
+                                    ColorNum = AxisHelper.GroupNum(Grp3, 100)
                                 Case 4
-                                    ColorNum = AxisHelper.CycleGroupIndex(Grp4, 100)
+                                    ColorNum = AxisHelper.GroupNum(Grp4, 100)
                             End Select
 
                             ' Each call draws one layer only: pass 4 fills, pass 5 borders and

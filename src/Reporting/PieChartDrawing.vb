@@ -676,10 +676,10 @@ Module PieChartDrawing
         rsz = dia * GlobalSettings.DefaultSymbolRadius * radius
         ' When the group's ValueType is 1, the value stored on group 0 is used in place of the
         ' group's own value.
-        If pd.SliceSize.Group(AxisHelper.CycleGroupIndex(cgrp, pd.SliceSize.NumGroups)).ValueType = 1 Then
+        If pd.SliceSize.Group(AxisHelper.GroupNum(cgrp, pd.SliceSize.NumGroups)).ValueType = 1 Then
             v1 = pd.SliceSize.Group(0).Value
         Else
-            v1 = pd.SliceSize.Group(AxisHelper.CycleGroupIndex(cgrp, pd.SliceSize.NumGroups)).Value
+            v1 = pd.SliceSize.Group(AxisHelper.GroupNum(cgrp, pd.SliceSize.NumGroups)).Value
         End If
         ' The size value is scaled by 0.012. For example, scale 2, DefaultSymbolRadius 5 and value
         ' 100 give rsz = 2 * 5 * 1.1 * 100 * 0.012 = 13.2. A zero or negative value falls back to
@@ -712,12 +712,12 @@ Module PieChartDrawing
             Loop
         End If
         ang = ang * 2 * Math.PI / 360
-        If pd.SliceOffset.Group(AxisHelper.CycleGroupIndex(cgrp, pd.SliceOffset.NumGroups)).ValueType = 1 Then
+        If pd.SliceOffset.Group(AxisHelper.GroupNum(cgrp, pd.SliceOffset.NumGroups)).ValueType = 1 Then
             xoff = pd.SliceOffset.Group(0).Value * Math.Cos(ang)
             yoff = pd.SliceOffset.Group(0).Value * Math.Sin(ang)
         Else
-            xoff = pd.SliceOffset.Group(AxisHelper.CycleGroupIndex(cgrp, pd.SliceOffset.NumGroups)).Value * Math.Cos(ang)
-            yoff = pd.SliceOffset.Group(AxisHelper.CycleGroupIndex(cgrp, pd.SliceOffset.NumGroups)).Value * Math.Sin(ang)
+            xoff = pd.SliceOffset.Group(AxisHelper.GroupNum(cgrp, pd.SliceOffset.NumGroups)).Value * Math.Cos(ang)
+            yoff = pd.SliceOffset.Group(AxisHelper.GroupNum(cgrp, pd.SliceOffset.NumGroups)).Value * Math.Sin(ang)
         End If
         ' The drawn diameter is 30 times 2 * rsz, so rsz = 13.2 gives 792. xmin and ymin are then
         ' recomputed as the top-left of that square, shifted by the offset.
@@ -798,10 +798,10 @@ Module PieChartDrawing
         dia2 = 0.012
         dia = RosePlotRenderer.GetSmallScaleFactor(pd.PlotData.DataWidth, pd.PlotData.DataHeight)
         rsz = dia * GlobalSettings.DefaultSymbolRadius * radius
-        If pd.SliceSize.Group(AxisHelper.CycleGroupIndex(cgrp, pd.SliceSize.NumGroups)).ValueType = 1 Then
+        If pd.SliceSize.Group(AxisHelper.GroupNum(cgrp, pd.SliceSize.NumGroups)).ValueType = 1 Then
             v1 = pd.SliceSize.Group(0).Value
         Else
-            v1 = pd.SliceSize.Group(AxisHelper.CycleGroupIndex(cgrp, pd.SliceSize.NumGroups)).Value
+            v1 = pd.SliceSize.Group(AxisHelper.GroupNum(cgrp, pd.SliceSize.NumGroups)).Value
         End If
         If v1 > 0 Then
             rsz = rsz * v1 * dia2
@@ -827,12 +827,12 @@ Module PieChartDrawing
             Loop
         End If
         ang = ang * 2 * Math.PI / 360
-        If pd.SliceOffset.Group(AxisHelper.CycleGroupIndex(cgrp, pd.SliceOffset.NumGroups)).ValueType = 1 Then
+        If pd.SliceOffset.Group(AxisHelper.GroupNum(cgrp, pd.SliceOffset.NumGroups)).ValueType = 1 Then
             xoff = pd.SliceOffset.Group(0).Value * Math.Cos(ang)
             yoff = pd.SliceOffset.Group(0).Value * Math.Sin(ang)
         Else
-            xoff = pd.SliceOffset.Group(AxisHelper.CycleGroupIndex(cgrp, pd.SliceOffset.NumGroups)).Value * Math.Cos(ang)
-            yoff = pd.SliceOffset.Group(AxisHelper.CycleGroupIndex(cgrp, pd.SliceOffset.NumGroups)).Value * Math.Sin(ang)
+            xoff = pd.SliceOffset.Group(AxisHelper.GroupNum(cgrp, pd.SliceOffset.NumGroups)).Value * Math.Cos(ang)
+            yoff = pd.SliceOffset.Group(AxisHelper.GroupNum(cgrp, pd.SliceOffset.NumGroups)).Value * Math.Sin(ang)
         End If
         dia2 = dia * 30
         xmin = xc - dia2 / 2 + xoff

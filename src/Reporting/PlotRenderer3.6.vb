@@ -60,7 +60,7 @@ Partial Module PlotRenderer3
 		Dim i As Integer
 		' d is mapped through GetGroupIndex before any lookup. An unrecognised TransparencyType
 		' returns 0.
-		g = AxisHelper.CycleGroupIndex(d, e.NumGroups)
+		g = AxisHelper.GroupNum(d, e.NumGroups)
 		Select Case e.Group(g).TransparencyType
 			Case 1
 				i = e.Group(0).Transparency
