@@ -272,15 +272,6 @@ Partial Module AxisHelper
 #Region "Groups, ticks and scales"
 
     ''' <summary>
-    ''' The format slot for group number group when there are count slots: groups past the last slot
-    ''' start again at 1 (1 to count, then count + 1 is 1 again). A count below 1 leaves the number as it is.
-    ''' </summary>
-    Friend Function CycleGroupIndex(ByVal group As Integer, ByVal count As Integer) As Integer
-        If count < 1 Or group < 1 Then Return group
-        Return ((group - 1) Mod count) + 1
-    End Function
-
-    ''' <summary>
     ''' Sets group's data tick line in tickLines from the tick settings: its width, and its fill from
     ''' the axis line (Axis source), the group's symbol (Group or Multiple source) or the tick's own
     ''' fill. angle (180 for horizontal ticks, 90 for vertical ones) orients the fill.
