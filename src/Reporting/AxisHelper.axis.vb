@@ -277,13 +277,21 @@ Partial Module AxisHelper
     ''' fill. angle (180 for horizontal ticks, 90 for vertical ones) orients the fill.
     ''' </summary>
     Friend Sub ConfigureTickGroup(ByVal group As Integer, ByVal tick As LegendStructures.TickmarkStructure, ByRef tickLines As LegendStructures.LineGroupsStructure, ByVal axisLine As LegendStructures.LineStructure, ByVal symbols As LegendStructures.SymbolGroupsStructure, ByVal angle As Single)
+        SetTickGroupFill(group, tick, tickLines, axisLine, Function() FormatSymbol(group, symbols).Fill, angle)
+    End Sub
+
+    ''' <summary>
+    ''' The tick line of group from the tick settings, the axis line or the group's own fill
+    ''' (groupFill, read only for the Group and Multiple sources).
+    ''' </summary>
+    Private Sub SetTickGroupFill(ByVal group As Integer, ByVal tick As LegendStructures.TickmarkStructure, ByRef tickLines As LegendStructures.LineGroupsStructure, ByVal axisLine As LegendStructures.LineStructure, ByVal groupFill As Func(Of LegendStructures.FillStructure), ByVal angle As Single)
         With tickLines.Group(group)
             Select Case tick.FillSource
                 Case ZENDEZO.Enums._ObjectFormatSource.Axis
                     .Fill = CType(axisLine.Fill.Clone, LegendStructures.FillStructure)
                     .Transparency = axisLine.Transparency
                 Case ZENDEZO.Enums._ObjectFormatSource.Group, ZENDEZO.Enums._ObjectFormatSource.Multiple
-                    .Fill = CType(FormatSymbol(group, symbols).Fill.Clone, LegendStructures.FillStructure)
+                    .Fill = CType(groupFill().Clone, LegendStructures.FillStructure)
                     .Transparency = tick.Transparency
                 Case Else
                     .Fill = CType(tick.TickFill.Clone, LegendStructures.FillStructure)
@@ -397,22 +405,7 @@ Partial Module AxisHelper
     ''' the symbols.
     ''' </summary>
     Friend Sub ConfigureTickGroup(ByVal group As Integer, ByVal tick As LegendStructures.TickmarkStructure, ByRef tickLines As LegendStructures.LineGroupsStructure, ByVal axisLine As LegendStructures.LineStructure, ByVal lines As LegendStructures.LineGroupsStructure, ByVal angle As Single)
-        With tickLines.Group(group)
-            Select Case tick.FillSource
-                Case ZENDEZO.Enums._ObjectFormatSource.Axis
-                    .Fill = CType(axisLine.Fill.Clone, LegendStructures.FillStructure)
-                    .Transparency = axisLine.Transparency
-                Case ZENDEZO.Enums._ObjectFormatSource.Group, ZENDEZO.Enums._ObjectFormatSource.Multiple
-                    Dim groupLine As LegendStructures.LineStructure = GetLineFormat(group, lines)
-                    .Fill = CType(groupLine.Fill.Clone, LegendStructures.FillStructure)
-                    .Transparency = tick.Transparency
-                Case Else
-                    .Fill = CType(tick.TickFill.Clone, LegendStructures.FillStructure)
-                    .Transparency = tick.Transparency
-            End Select
-            .Fill.Angle = angle
-            .Style.Width = tick.Width
-        End With
+        SetTickGroupFill(group, tick, tickLines, axisLine, Function() GetLineFormat(group, lines).Fill, angle)
     End Sub
 
     ''' <summary>Fills a width by height box whose top left corner is (x, y).</summary>
