@@ -123,26 +123,10 @@ Partial Module AutoReportModule
             Dim bold(numTitleRows + numRows) As Boolean
             Dim separator As String = StringTable.ReadString(279731)
             For r As Integer = 1 To numTitleRows
-                Dim text As String = ""
-                For c As Integer = 1 To Math.Min(numCols, Data.ColumnTitles.GetUpperBound(1))
-                    Dim tag As String = ""
-                    Dim cell As Object = Data.ColumnTitles(r, c)
-                    ExtractTag(cell, tag, False, True)
-                    If ContainsTag(tag, StringTable.ReadString(529810)) Then bold(r) = True
-                    text = text & If(c > 1, separator, "") & CStr(cell)
-                Next
-                lines(r) = text
+                lines(r) = JoinTableRow(Data.ColumnTitles, r, numCols, separator, Function(cell, c) CStr(cell), bold(r))
             Next
             For r As Integer = 1 To numRows
-                Dim text As String = ""
-                For c As Integer = 1 To Math.Min(numCols, Data.TableData.GetUpperBound(1))
-                    Dim tag As String = ""
-                    Dim cell As Object = Data.TableData(r, c)
-                    ExtractTag(cell, tag, False, True)
-                    If ContainsTag(tag, StringTable.ReadString(529810)) Then bold(numTitleRows + r) = True
-                    text = text & If(c > 1, separator, "") & FormatTableCell(Data, cell, c)
-                Next
-                lines(numTitleRows + r) = text
+                lines(numTitleRows + r) = JoinTableRow(Data.TableData, r, numCols, separator, Function(cell, c) FormatTableCell(Data, cell, c), bold(numTitleRows + r))
             Next
             Dim ruler As Reporting2.RulerType
             ComputeRulerWidth(lines, 0.25F * Data.TableColumnSpacingMultFactor, Data.ColumnJustification, Data.DefaultColumnJustification, False, ruler)
@@ -165,6 +149,22 @@ Partial Module AutoReportModule
         WriteReportLines(Data.Definitions, Data.NumDefinitions, Nothing, MatrixPrintHelpers.Defaults.Left, Data.DefinitionColumnSpacingMultFactor, w)
         WriteBlankLine(w)
     End Sub
+
+    ''' <summary>
+    ''' Row r of cells, its columns up to numCols joined by separator, each cell's tag taken off and
+    ''' its text given by cellText; bold is set when a cell's tag asks for bold.
+    ''' </summary>
+    Private Function JoinTableRow(ByVal cells(,) As Object, ByVal r As Integer, ByVal numCols As Integer, ByVal separator As String, ByVal cellText As Func(Of Object, Integer, String), ByRef bold As Boolean) As String
+        Dim text As String = ""
+        For c As Integer = 1 To Math.Min(numCols, cells.GetUpperBound(1))
+            Dim tag As String = ""
+            Dim cell As Object = cells(r, c)
+            ExtractTag(cell, tag, False, True)
+            If ContainsTag(tag, StringTable.ReadString(529810)) Then bold = True
+            text = text & If(c > 1, separator, "") & cellText(cell, c)
+        Next
+        Return text
+    End Function
 
     ''' <summary>
     ''' Writes lines(1 To count) of a title, subheading or footer section under their own ruler,
