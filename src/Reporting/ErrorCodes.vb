@@ -18,6 +18,7 @@ Module ErrorCodes
     ''' <summary>The kinds of entry the usage log records.</summary>
     Public Enum ErrorCategory As Integer
         PanelOpened = 0
+        ProcedureRun = 1
     End Enum
 
     ''' <summary>One entry of the usage log.</summary>

@@ -6,7 +6,7 @@ Namespace Reporting
 ''' <summary>
 ''' This program creates and displays a scatter plot.
 ''' </summary>
-Friend NotInheritable Class ScatterPlot3DRunner
+Partial Friend NotInheritable Class ScatterPlot3DRunner
 
 #Region "Specific Data Declarations"
     '----------------------------------------------------------------------

@@ -6,7 +6,7 @@ Namespace Reporting
 ''' The class declares only private fields, each starting at its type default: Nothing for objects,
 ''' strings and arrays without bounds, zero for numbers, False for Booleans.
 ''' </summary>
-Friend NotInheritable Class ScatterPlotState
+Partial Friend NotInheritable Class ScatterPlotState
 
 #Region "Specific Data Declarations"
     '----------------------------------------------------------------------

@@ -69,7 +69,7 @@ Partial Public Class PanelFrm
                 Case 24
                     ' The file list is loaded before the caption is matched, even when no caption
                     ' matches.
-                    GlobalSettings.CurrentLicenseInfo.G_Dirs.GetFiles(ErrorCodes.PHProcLoadType.ProcTool)
+                    GlobalSettings.CurrentLicenseInfo.ErrorLog.SetLoadType(ErrorCodes.PHProcLoadType.ProcTool)
                     ' LblCaption must equal one of the localized strings exactly; the first
                     ' matching case wins, and no match opens nothing.
                     Select Case PanelObjects(CNTL).LblCaption

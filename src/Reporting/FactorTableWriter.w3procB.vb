@@ -1,0 +1,10 @@
+Namespace Reporting
+Partial Friend NotInheritable Class FactorTableWriter
+
+    Friend Sub PopulatePanelForm(ByRef NumeqnPreVar As Integer, ByRef PanelArray() As Reporting2.PanelObjType, ByRef g_PanelFrm As ZENDEZO.PanelFrm)
+        ' Stand-in: the first commit holds no part of this procedure and nothing beside its caller says what it computes.
+        Throw New NotSupportedException("FactorTableWriter.PopulatePanelForm")
+    End Sub
+
+End Class
+End Namespace

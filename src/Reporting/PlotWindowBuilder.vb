@@ -1,0 +1,10 @@
+Namespace Reporting
+    Public Class PlotWindowBuilder
+
+        Friend Sub LoadPanel(ByRef NumeqnPreVar As Integer, ByRef PanelArray() As Reporting2.PanelObjType, ByRef g_PanelFrm As ZENDEZO.PanelFrm)
+            ' Stand-in: the first commit holds no part of this procedure and nothing beside its caller says what it computes.
+            Throw New NotSupportedException("PlotWindowBuilder.LoadPanel")
+        End Sub
+
+    End Class
+End Namespace

@@ -1,0 +1,10 @@
+Namespace Reporting
+Partial Friend NotInheritable Class ScatterPlot3DRunner
+
+    Friend Sub RunAnalysis(ByRef NumeqnPreVar As Integer, ByRef PanelArray() As Reporting2.PanelObjType, ByRef g_PanelFrm As ZENDEZO.PanelFrm)
+        ' Stand-in: the first commit holds no part of this procedure and nothing beside its caller says what it computes.
+        Throw New NotSupportedException("ScatterPlot3DRunner.RunAnalysis")
+    End Sub
+
+End Class
+End Namespace
