@@ -2,7 +2,7 @@ Namespace Reporting
 Partial Friend NotInheritable Class PanelData
 
     Friend Sub RunAnalysis(ByRef NumeqnPreVar As Integer, ByRef PanelArray() As Reporting2.PanelObjType, ByRef g_PanelFrm As ZENDEZO.PanelFrm)
-        ' Stand-in: the first commit holds no part of this procedure and nothing beside its caller says what it computes.
+        ' Stand-in: the class holds field declarations only; the first commit holds no step of procedure 297.
         Throw New NotSupportedException("PanelData.RunAnalysis")
     End Sub
 
