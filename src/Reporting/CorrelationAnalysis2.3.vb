@@ -455,6 +455,7 @@ Partial Friend NotInheritable Class CorrelationAnalysis2
 			Next Width
 		Next Index
 
+		Range.ShowStat = Range.NumGroups
 		Call EffectSizeCalculator.ComputeEffectEstimates(Range, Series, Cells)
 	End Sub
 

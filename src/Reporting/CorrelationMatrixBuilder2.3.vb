@@ -528,6 +528,7 @@ Partial Friend NotInheritable Class CorrelationMatrixBuilder2
         Next _startIndex
 
         ' Hands the finished group results on for pairwise comparisons.
+        _plotStyle.ShowStat = _plotStyle.GroupCount
         Call EffectSizeCalculator.ComputePairwiseComparisons(_plotStyle, _pointSeries, _cellGrid)
     End Sub
 

@@ -557,6 +557,7 @@ Partial Friend NotInheritable Class CorrelationMatrixBuilder3
 
         ' This runs only after every group's matrices are complete and reads _dataPoints as filled
         ' above.
+        _plotArea.ShowStat = _plotArea.NumGroups
         Call EffectSizeCalculator.ComputePairwiseComparisons(_plotArea, _dataPoints, _cellGrid)
 
     End Sub
