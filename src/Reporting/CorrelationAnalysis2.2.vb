@@ -324,59 +324,59 @@ Partial Friend NotInheritable Class CorrelationAnalysis2
 
         ' Section 10 is always written. Every other section code is written only when its option
         ' is non-zero.
-        EffectSizeCalculator.WriteSection(10, Range, Series, Cells, Caption, Header, Rulers)
+        EffectSizeCalculator.WriteFormula(10, Range, Series, Cells, Caption, Header, Rulers)
         ChartHelpers.PollForCancel()
 
         StyleMapper.AppendLine(Panel.RichTextBox_Notes, StringTable.ReadString(1328134))
 
         If Range.GroupCount > 0 Then
-            EffectSizeCalculator.WriteSection(100, Range, Series, Cells, Caption, Header, Rulers)
+            EffectSizeCalculator.WriteFormula(100, Range, Series, Cells, Caption, Header, Rulers)
         End If
         If Range.VarCount > 0 Then
-            EffectSizeCalculator.WriteSection(101, Range, Series, Cells, Caption, Header, Rulers)
+            EffectSizeCalculator.WriteFormula(101, Range, Series, Cells, Caption, Header, Rulers)
         End If
         If Range.ObsCount > 0 Then
-            EffectSizeCalculator.WriteSection(102, Range, Series, Cells, Caption, Header, Rulers)
+            EffectSizeCalculator.WriteFormula(102, Range, Series, Cells, Caption, Header, Rulers)
         End If
         If Range.MaxSteps > 0 Then
-            EffectSizeCalculator.WriteSection(103, Range, Series, Cells, Caption, Header, Rulers)
+            EffectSizeCalculator.WriteFormula(103, Range, Series, Cells, Caption, Header, Rulers)
         End If
         If Range.Restarts > 0 Then
-            EffectSizeCalculator.WriteSection(104, Range, Series, Cells, Caption, Header, Rulers)
+            EffectSizeCalculator.WriteFormula(104, Range, Series, Cells, Caption, Header, Rulers)
         End If
         If Range.Checks > 0 Then
-            EffectSizeCalculator.WriteSection(105, Range, Series, Cells, Caption, Header, Rulers)
+            EffectSizeCalculator.WriteFormula(105, Range, Series, Cells, Caption, Header, Rulers)
         End If
         If Range.Cycles > 0 Then
-            EffectSizeCalculator.WriteSection(106, Range, Series, Cells, Caption, Header, Rulers)
+            EffectSizeCalculator.WriteFormula(106, Range, Series, Cells, Caption, Header, Rulers)
         End If
         If Range.Burnin > 0 Then
-            EffectSizeCalculator.WriteSection(107, Range, Series, Cells, Caption, Header, Rulers)
+            EffectSizeCalculator.WriteFormula(107, Range, Series, Cells, Caption, Header, Rulers)
         End If
         If Range.Thinning > 0 Then
-            EffectSizeCalculator.WriteSection(108, Range, Series, Cells, Caption, Header, Rulers)
+            EffectSizeCalculator.WriteFormula(108, Range, Series, Cells, Caption, Header, Rulers)
         End If
         If Range.Chains > 0 Then
-            EffectSizeCalculator.WriteSection(109, Range, Series, Cells, Caption, Header, Rulers)
+            EffectSizeCalculator.WriteFormula(109, Range, Series, Cells, Caption, Header, Rulers)
         End If
         If Range.Batches > 0 Then
-            EffectSizeCalculator.WriteSection(110, Range, Series, Cells, Caption, Header, Rulers)
+            EffectSizeCalculator.WriteFormula(110, Range, Series, Cells, Caption, Header, Rulers)
         End If
         If Range.Blocks > 0 Then
-            EffectSizeCalculator.WriteSection(111, Range, Series, Cells, Caption, Header, Rulers)
+            EffectSizeCalculator.WriteFormula(111, Range, Series, Cells, Caption, Header, Rulers)
         End If
         If Range.Passes > 0 Then
-            EffectSizeCalculator.WriteSection(112, Range, Series, Cells, Caption, Header, Rulers)
+            EffectSizeCalculator.WriteFormula(112, Range, Series, Cells, Caption, Header, Rulers)
             ' Section 113 is only reachable when Passes is set.
             If Range.Probes <> 0 Then
-                EffectSizeCalculator.WriteSection(113, Range, Series, Cells, Caption, Header, Rulers)
+                EffectSizeCalculator.WriteFormula(113, Range, Series, Cells, Caption, Header, Rulers)
             End If
         End If
         If Range.Reps > 0 Then
-            EffectSizeCalculator.WriteSection(114, Range, Series, Cells, Caption, Header, Rulers)
+            EffectSizeCalculator.WriteFormula(114, Range, Series, Cells, Caption, Header, Rulers)
         End If
         If Range.Trials > 0 Then
-            EffectSizeCalculator.WriteSection(115, Range, Series, Cells, Caption, Header, Rulers)
+            EffectSizeCalculator.WriteFormula(115, Range, Series, Cells, Caption, Header, Rulers)
         End If
 
         StyleMapper.AppendLine(Panel.RichTextBox_Notes, StringTable.ReadString(835609))

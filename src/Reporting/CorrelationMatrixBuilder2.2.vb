@@ -411,91 +411,91 @@ Namespace Reporting
             End If
 
             ' Write the reports
-            EffectSizeCalculator.WriteReport(11, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
+            EffectSizeCalculator.WriteFormula(11, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
             ChartHelpers.PollForCancel()
             StyleMapper.AppendLine(_panel.RichTextBox_Notes, StringTable.ReadString(1328134))
 
             If _plotStyle.GroupCount > 0 Then
-                EffectSizeCalculator.WriteReport(100, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
+                EffectSizeCalculator.WriteFormula(100, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
             End If
             If _plotStyle.VarCount > 0 Then
-                EffectSizeCalculator.WriteReport(101, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
+                EffectSizeCalculator.WriteFormula(101, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
             End If
             If _plotStyle.ObsCount > 0 Then
-                EffectSizeCalculator.WriteReport(102, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
+                EffectSizeCalculator.WriteFormula(102, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
             End If
             If _plotStyle.MaxSteps > 0 Then
-                EffectSizeCalculator.WriteReport(103, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
+                EffectSizeCalculator.WriteFormula(103, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
             End If
             If _plotStyle.Restarts > 0 Then
-                EffectSizeCalculator.WriteReport(104, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
+                EffectSizeCalculator.WriteFormula(104, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
             End If
             If _plotStyle.Checks > 0 Then
-                EffectSizeCalculator.WriteReport(105, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
+                EffectSizeCalculator.WriteFormula(105, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
             End If
             If _plotStyle.Cycles > 0 Then
-                EffectSizeCalculator.WriteReport(106, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
+                EffectSizeCalculator.WriteFormula(106, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
             End If
             If _plotStyle.Burnin > 0 Then
-                EffectSizeCalculator.WriteReport(107, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
+                EffectSizeCalculator.WriteFormula(107, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
             End If
             If _plotStyle.Thinning > 0 Then
-                EffectSizeCalculator.WriteReport(108, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
+                EffectSizeCalculator.WriteFormula(108, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
             End If
             If _plotStyle.Chains > 0 Then
-                EffectSizeCalculator.WriteReport(109, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
+                EffectSizeCalculator.WriteFormula(109, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
             End If
             If _plotStyle.Batches > 0 Then
-                EffectSizeCalculator.WriteReport(110, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
+                EffectSizeCalculator.WriteFormula(110, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
             End If
             If _plotStyle.Blocks > 0 Then
-                EffectSizeCalculator.WriteReport(111, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
+                EffectSizeCalculator.WriteFormula(111, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
             End If
             If _plotStyle.Passes > 0 Then
-                EffectSizeCalculator.WriteReport(112, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
+                EffectSizeCalculator.WriteFormula(112, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
                 If _plotStyle.Probes <> 0 Then
-                    EffectSizeCalculator.WriteReport(113, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
+                    EffectSizeCalculator.WriteFormula(113, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
                 End If
             End If
             If _plotStyle.Reps > 0 Then
-                EffectSizeCalculator.WriteReport(114, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
+                EffectSizeCalculator.WriteFormula(114, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
             End If
             If _plotStyle.Trials > 0 Then
-                EffectSizeCalculator.WriteReport(115, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
+                EffectSizeCalculator.WriteFormula(115, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
             End If
 
             ' ShowT22 is not assigned in this method. These test tables are written only when it
             ' is above 1.
             If _plotStyle.ShowT22 > 1 Then
                 If _plotStyle.Phases <> 0 Then
-                    EffectSizeCalculator.WriteReport(3, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
+                    EffectSizeCalculator.WriteFormula(3, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
                 End If
                 If _plotStyle.Sweeps <> 0 Then
-                    EffectSizeCalculator.WriteReport(5, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
+                    EffectSizeCalculator.WriteFormula(5, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
                 End If
                 If _plotStyle.Grids <> 0 Then
-                    EffectSizeCalculator.WriteReport(4, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
+                    EffectSizeCalculator.WriteFormula(4, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
                 End If
                 If _plotStyle.Rounds <> 0 Then
-                    EffectSizeCalculator.WriteReport(6, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
+                    EffectSizeCalculator.WriteFormula(6, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
                 End If
                 If _plotStyle.Epochs <> 0 Then
-                    EffectSizeCalculator.WriteReport(7, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
+                    EffectSizeCalculator.WriteFormula(7, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
                 End If
                 If _plotStyle.Draws <> 0 Then
-                    EffectSizeCalculator.WriteReport(17, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
+                    EffectSizeCalculator.WriteFormula(17, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
                 End If
                 If _plotStyle.Tries <> 0 Then
-                    EffectSizeCalculator.WriteReport(19, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
+                    EffectSizeCalculator.WriteFormula(19, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
                 End If
                 If _plotStyle.Replicates <> 0 Then
-                    EffectSizeCalculator.WriteReport(18, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
+                    EffectSizeCalculator.WriteFormula(18, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
                 End If
                 If _plotStyle.Segments <> 0 Then
-                    EffectSizeCalculator.WriteReport(20, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
+                    EffectSizeCalculator.WriteFormula(20, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
                 End If
                 If _plotStyle.Regions <> 0 Then
-                    EffectSizeCalculator.WriteReport(21, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
+                    EffectSizeCalculator.WriteFormula(21, _plotStyle, _pointSeries, _cellGrid, _label, _headerKind, _rulers)
                 End If
             End If
 

@@ -13,8 +13,10 @@ Namespace Reporting
         ''' estimate of each group and response with its standard error, limits, z value and
         ''' two-sided p-value, as ComputeEffectEstimates or ComputePairwiseComparisons left them.
         ''' Values equal to -1.7E+308 are left blank.
+        ''' CorrelationAnalysis2 and CorrelationMatrixBuilder2 called it as WriteSection and WriteReport,
+        ''' names other modules already use; they call it by CorrelationMatrixBuilder3's name.
         ''' </summary>
-        Public Sub WriteSection(ByVal section As Integer, ByRef options As TslsDefinitions.AnalysisOptions, ByRef summaries() As TslsDefinitions.GroupSummary, ByRef comparisons(,,,) As TslsDefinitions.ComparisonResult, ByRef label As String, ByRef header As Reporting2.HeType, ByRef rulers() As Reporting2.RulerType)
+        Public Sub WriteFormula(ByVal section As Integer, ByRef options As TslsDefinitions.AnalysisOptions, ByRef summaries() As TslsDefinitions.GroupSummary, ByRef comparisons(,,,) As TslsDefinitions.ComparisonResult, ByRef label As String, ByRef header As Reporting2.HeType, ByRef rulers() As Reporting2.RulerType)
             Dim rows As New List(Of Object())
             Dim numGroups As Integer = 0
             Dim numResponses As Integer = options.ShowCov
@@ -81,16 +83,6 @@ Namespace Reporting
             Dim subheadings() As String = Nothing
             If Len(label) > 0 Then subheadings = New String() {Nothing, label}
             AutoReportModule.WriteTable3("", Nothing, cells, subheadings, header)
-        End Sub
-
-        ''' <summary>WriteSection under the name CorrelationMatrixBuilder2 calls it by.</summary>
-        Public Sub WriteReport(ByVal section As Integer, ByRef options As TslsDefinitions.AnalysisOptions, ByRef summaries() As TslsDefinitions.GroupSummary, ByRef comparisons(,,,) As TslsDefinitions.ComparisonResult, ByRef label As String, ByRef header As Reporting2.HeType, ByRef rulers() As Reporting2.RulerType)
-            WriteSection(section, options, summaries, comparisons, label, header, rulers)
-        End Sub
-
-        ''' <summary>WriteSection under the name CorrelationMatrixBuilder3 calls it by.</summary>
-        Public Sub WriteFormula(ByVal section As Integer, ByRef options As TslsDefinitions.AnalysisOptions, ByRef summaries() As TslsDefinitions.GroupSummary, ByRef comparisons(,,,) As TslsDefinitions.ComparisonResult, ByRef label As String, ByRef header As Reporting2.HeType, ByRef rulers() As Reporting2.RulerType)
-            WriteSection(section, options, summaries, comparisons, label, header, rulers)
         End Sub
 
         ''' <summary>A value in the section's format; -1.7E+308 (not computable) stays blank.</summary>

@@ -1,0 +1,65 @@
+Namespace Reporting
+Partial Friend NotInheritable Class DiagnosticAccuracyModel
+
+    Private Sub InitializeOutput()
+        ' Stand-in: the first commit holds no part of this step and nothing beside its caller says what it does.
+        Throw New NotSupportedException("DiagnosticAccuracyModel.InitializeOutput")
+    End Sub
+
+    Private Sub WriteConditionalEffects()
+        ' Stand-in: the first commit holds no part of this step and nothing beside its caller says what it does.
+        Throw New NotSupportedException("DiagnosticAccuracyModel.WriteConditionalEffects")
+    End Sub
+
+    Private Sub WriteConditionalPower()
+        ' Stand-in: the first commit holds no part of this step and nothing beside its caller says what it does.
+        Throw New NotSupportedException("DiagnosticAccuracyModel.WriteConditionalPower")
+    End Sub
+
+    Private Sub WriteUnconditionalTable()
+        ' Stand-in: the first commit holds no part of this step and nothing beside its caller says what it does.
+        Throw New NotSupportedException("DiagnosticAccuracyModel.WriteUnconditionalTable")
+    End Sub
+
+    Private Sub WriteUnconditionalPlot()
+        ' Stand-in: the first commit holds no part of this step and nothing beside its caller says what it does.
+        Throw New NotSupportedException("DiagnosticAccuracyModel.WriteUnconditionalPlot")
+    End Sub
+
+    Private Sub BuildTableFormat()
+        ' Stand-in: the first commit holds no part of this step and nothing beside its caller says what it does.
+        Throw New NotSupportedException("DiagnosticAccuracyModel.BuildTableFormat")
+    End Sub
+
+    Private Sub WriteComparisonTable(ByVal term As Integer, ByVal kind As Integer, ByVal inputSlot As Integer, ByVal editSlot As Integer, ByVal firstSection As Integer, ByRef pageCount As Integer, ByRef pageNames() As String)
+        ' Stand-in: the first commit holds no part of this step and nothing beside its caller says what it does.
+        Throw New NotSupportedException("DiagnosticAccuracyModel.WriteComparisonTable")
+    End Sub
+
+    Private Sub WriteGroupLocations(ByRef pageCount As Integer, ByRef pageNames() As String)
+        ' Stand-in: the first commit holds no part of this step and nothing beside its caller says what it does.
+        Throw New NotSupportedException("DiagnosticAccuracyModel.WriteGroupLocations")
+    End Sub
+
+    Private Sub WriteProportionateDifferences(ByRef pageCount As Integer, ByRef pageNames() As String)
+        ' Stand-in: the first commit holds no part of this step and nothing beside its caller says what it does.
+        Throw New NotSupportedException("DiagnosticAccuracyModel.WriteProportionateDifferences")
+    End Sub
+
+    Private Sub WriteGroupDifferences(ByRef pageCount As Integer, ByRef pageNames() As String)
+        ' Stand-in: the first commit holds no part of this step and nothing beside its caller says what it does.
+        Throw New NotSupportedException("DiagnosticAccuracyModel.WriteGroupDifferences")
+    End Sub
+
+    Private Sub ComputeModelSummary()
+        ' Stand-in: the first commit holds no part of this step and nothing beside its caller says what it does.
+        Throw New NotSupportedException("DiagnosticAccuracyModel.ComputeModelSummary")
+    End Sub
+
+    Private Sub WriteSectionHeader()
+        ' Stand-in: the first commit holds no part of this step and nothing beside its caller says what it does.
+        Throw New NotSupportedException("DiagnosticAccuracyModel.WriteSectionHeader")
+    End Sub
+
+End Class
+End Namespace
