@@ -16,9 +16,11 @@ Partial Friend NotInheritable Class AppraisalRatioReport
         Throw New NotSupportedException("AppraisalRatioReport.ResetColors")
     End Sub
 
+    ''' <summary>
+    ''' The report's rulers, 0 to 18 (as declared), in AutoReportModule.PlainRulers' plain form.
+    ''' </summary>
     Private Sub SetRulers()
-        ' Stand-in: the first commit holds no part of this step and nothing beside its caller says what it does.
-        Throw New NotSupportedException("AppraisalRatioReport.SetRulers")
+        Rulers = AutoReportModule.PlainRulers(18)
     End Sub
 
     Private Sub CheckData()

@@ -33,7 +33,7 @@ Namespace Reporting
                         ' first row, and never when no row is produced.
                         If (CountTwo = 0) Then
 
-                            WriteSectionHeader()
+                            BuildReport()
 
                         End If
 

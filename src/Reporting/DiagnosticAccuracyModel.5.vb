@@ -13,7 +13,7 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
 		StyleMapper.AppendLine(OwnerPanel.RichTextBox_Notes, StringTable.ReadString(856898))
 		' ModelForm values without a Case here, such as 11 to 13, get no heading. The second
 		' Select likewise writes no title rows for them.
-		Select Case RegressionData2.ModelForm
+		Select Case PrimaryCurve.Revision
 
 			Case 1
 				AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1193532), 0, HeKindSetting)
@@ -38,13 +38,13 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
 
 			Case 8
 				' The suffix from entry 295487 is added for every GridRowSix value except 1.
-				AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1193751) & RegressionData2.ReportData.VLab(RegressionData2.XVar) & StringTable.ReadString(566560) & LabelList(ModelIndex) & If(GridRowSix = 1, "", StringTable.ReadString(295487)), 0, HeKindSetting)
+				AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1193751) & PrimaryCurve.Model.VLab(PrimaryCurve.Pages) & StringTable.ReadString(566560) & LabelList(ModelIndex) & If(GridRowSix = 1, "", StringTable.ReadString(295487)), 0, HeKindSetting)
 
 			Case 9
-				AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1193776) & RegressionData2.ReportData.VLab(RegressionData2.XVar) & StringTable.ReadString(566560) & LabelList(ModelIndex), 0, HeKindSetting)
+				AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1193776) & PrimaryCurve.Model.VLab(PrimaryCurve.Pages) & StringTable.ReadString(566560) & LabelList(ModelIndex), 0, HeKindSetting)
 
 			Case 10
-				AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1193829) & RegressionData2.ReportData.VLab(RegressionData2.XVar) & StringTable.ReadString(566560) & LabelList(ModelIndex), 0, HeKindSetting)
+				AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1193829) & PrimaryCurve.Model.VLab(PrimaryCurve.Pages) & StringTable.ReadString(566560) & LabelList(ModelIndex), 0, HeKindSetting)
 
 			Case 14
 				AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1193880), 0, HeKindSetting)
@@ -57,14 +57,14 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
 
 		End Select
 
-		Select Case RegressionData2.ModelForm
+		Select Case PrimaryCurve.Revision
 
 			Case 1, 2, 3
 				' ReDim without Preserve clears the array. So when RegForm is not 2, entries 1 to
 				' 5 stay Nothing in the rows below.
 				ReDim ObjectListThree(6)
-				If RegressionData2.RegForm = 2 Then
-					ObjectListThree(1) = StringTable.ReadString(991094) & RegressionData2.RegTitle & StringTable.ReadString(991125)
+				If PrimaryCurve.RegForm = 2 Then
+					ObjectListThree(1) = StringTable.ReadString(991094) & PrimaryCurve.RegTitle & StringTable.ReadString(991125)
 					ObjectListThree(2) = StringTable.ReadString(1194085)
 					ObjectListThree(3) = StringTable.ReadString(1194134)
 					ObjectListThree(4) = StringTable.ReadString(85551)
@@ -74,7 +74,7 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
 				' These four calls write four title rows. The RegForm-dependent entries occupy the
 				' fifth column, and the last row also uses the sixth.
 				AutoReportModule.Invoke("", 0, "", 0, "", 0, "", 0, ObjectListThree(1), 0, "", 0, HeKindSetting)
-				AutoReportModule.Invoke("", 0, StringTable.ReadString(946142) & RegressionData2.ReportData.VLab(RegressionData2.XVar), 0, "", 0, "", 0, ObjectListThree(2), 0, "", 0, HeKindSetting)
+				AutoReportModule.Invoke("", 0, StringTable.ReadString(946142) & PrimaryCurve.Model.VLab(PrimaryCurve.Pages), 0, "", 0, "", 0, ObjectListThree(2), 0, "", 0, HeKindSetting)
 				AutoReportModule.Invoke("", 0, "", 0, "", 0, StringTable.ReadString(869781), 0, ObjectListThree(3), 0, "", 0, HeKindSetting)
 				AutoReportModule.Invoke(StringTable.ReadString(525881), 0, StringTable.ReadString(830486), 0, StringTable.ReadString(869781), 0, StringTable.ReadString(305858), 0, ObjectListThree(4), 0, ObjectListThree(5), 0, HeKindSetting)
 
@@ -91,7 +91,7 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
 				ObjectListFour(1) = StringTable.ReadString(525881)
 
 				ObjectListThree(2) = StringTable.ReadString(830486)
-				ObjectListFour(2) = RegressionData2.ReportData.VLab(RegressionData2.XVar)
+				ObjectListFour(2) = PrimaryCurve.Model.VLab(PrimaryCurve.Pages)
 
 				SampleCount = 2
 				' R9 is computed once, so every generated column shows the same number: the count
@@ -103,7 +103,7 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
 					SampleCount = SampleCount + 1
 					ObjectListFive(SampleCount) = ""
 					' Within this Case, this test splits forms 4 to 6 from forms 14 to 16.
-					If RegressionData2.ModelForm < 10 Then
+					If PrimaryCurve.Revision < 10 Then
 						ObjectListTwo(SampleCount) = StringTable.ReadString(1113598) & CStr(R9) & StringTable.ReadString(1194193)
 						ObjectListThree(SampleCount) = StringTable.ReadString(946739) & CStr(R9) & StringTable.ReadString(1194214)
 					Else
@@ -131,7 +131,7 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
 				ObjectListFour(1) = StringTable.ReadString(525881)
 
 				ObjectListThree(2) = StringTable.ReadString(830486)
-				ObjectListFour(2) = RegressionData2.ReportData.VLab(RegressionData2.XVar)
+				ObjectListFour(2) = PrimaryCurve.Model.VLab(PrimaryCurve.Pages)
 				ObjectListThree(3) = StringTable.ReadString(828940)
 				ObjectListFour(3) = StringTable.ReadString(58383)
 
@@ -153,7 +153,7 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
 				ObjectListFour(1) = StringTable.ReadString(525881)
 
 				ObjectListThree(2) = StringTable.ReadString(830486)
-				ObjectListFour(2) = RegressionData2.ReportData.VLab(RegressionData2.XVar)
+				ObjectListFour(2) = PrimaryCurve.Model.VLab(PrimaryCurve.Pages)
 
 				' Starting at 1 and stepping by 2 places variables in columns 3, 5 and 7. With a
 				' bound of 8, at most three variables fit (ResponseCount to TargetIndex). A fourth
@@ -167,10 +167,10 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
 					' Labels longer than 10 characters are replaced by entry 2942 followed by the
 					' variable's position relative to Intercept. Example: IXD 4 with Intercept 1
 					' prints 3.
-					If Len(RegressionData2.ReportData.df(ActiveVariables.IXD(SecondGroupCount)).Label) > 10 Then
-						ObjectListFour(SampleCount) = StringTable.ReadString(2942) & CStr(ActiveVariables.IXD(SecondGroupCount) - RegressionData2.ReportData.Intercept)
+					If Len(PrimaryCurve.Model.df(_subModel.IXD(SecondGroupCount)).Label) > 10 Then
+						ObjectListFour(SampleCount) = StringTable.ReadString(2942) & CStr(_subModel.IXD(SecondGroupCount) - PrimaryCurve.Model.Intercept)
 					Else
-						ObjectListFour(SampleCount) = RegressionData2.ReportData.df(ActiveVariables.IXD(SecondGroupCount)).Label
+						ObjectListFour(SampleCount) = PrimaryCurve.Model.df(_subModel.IXD(SecondGroupCount)).Label
 					End If
 
 				Next
@@ -186,7 +186,7 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
 				ObjectListFour(1) = StringTable.ReadString(525881)
 
 				ObjectListThree(2) = StringTable.ReadString(830486)
-				ObjectListFour(2) = RegressionData2.ReportData.VLab(RegressionData2.XVar)
+				ObjectListFour(2) = PrimaryCurve.Model.VLab(PrimaryCurve.Pages)
 				' Forms 9 and 10 share columns 1 to 3. They differ only in the entries at columns
 				' 5 and 7.
 				ObjectListThree(3) = StringTable.ReadString(888628)
@@ -214,7 +214,7 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
 				ObjectListFour(1) = StringTable.ReadString(525881)
 
 				ObjectListThree(2) = StringTable.ReadString(830486)
-				ObjectListFour(2) = RegressionData2.ReportData.VLab(RegressionData2.XVar)
+				ObjectListFour(2) = PrimaryCurve.Model.VLab(PrimaryCurve.Pages)
 				ObjectListThree(3) = StringTable.ReadString(888628)
 				ObjectListFour(3) = StringTable.ReadString(888635)
 

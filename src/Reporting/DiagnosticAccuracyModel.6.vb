@@ -6,7 +6,7 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
 
     Private Sub WriteObservationDiagnostics()
         Dim AnyMismatch, AnyExcluded As Boolean
-        Select Case PrimaryCurve.ReportType
+        Select Case PrimaryCurve.Revision
             Case 1
                 ' For report type 1 this check reads GridRowSeventeen as left by earlier code,
                 ' before the loop below reassigns it. When it exceeds the default row height,
@@ -37,7 +37,7 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
                 AutoReportModule.WriteSectionList(15, 15, LegendColumns, SectionLists)
         End Select
         CountTwo = 0
-        ExposureCount = PrimaryCurve.ReportType
+        ExposureCount = PrimaryCurve.Revision
         AnyMismatch = False
         AnyExcluded = False
         For GridRowTwelve = 1 To PrimaryCurve.LikelihoodCounts.Total
@@ -73,7 +73,7 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
                         End If
                     End If
                     If .PredGroup > 0 Then
-                        Select Case PrimaryCurve.ReportType
+                        Select Case PrimaryCurve.Revision
                             Case 1, 2, 3
                                 _rowValues(3) = LabelList(.PredGroup)
                                 _rowValues(4) = ListSamples.FormatNumberValue(.Pred(.PredGroup).Value, InputPath)
@@ -157,7 +157,7 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
 
                     ' Types 2, 5 and 15 print only misclassified rows. Types 3, 6 and 16 print
                     ' only rows with YMissing = 1. The remaining types print every row.
-                    Select Case PrimaryCurve.ReportType
+                    Select Case PrimaryCurve.Revision
                         Case 1, 4, 7, 8, 9, 10, 14
                             PlotOptionFour = 1
                         Case 2, 5, 15
@@ -183,7 +183,7 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
         Next
         ' Justification and spacing apply to the rows already appended, so they must come after
         ' the loop.
-        Select Case PrimaryCurve.ReportType
+        Select Case PrimaryCurve.Revision
             Case 1
                 AutoReportModule.SetColumnJustificationAt(3, MatrixPrintHelpers.Defaults.Left, HeKindSetting)
             Case 7, 8, 9, 10

@@ -1,9 +1,12 @@
 Namespace Reporting
 Partial Friend NotInheritable Class DiagnosticAccuracyModel
 
+    ''' <summary>
+    ''' Prepares the report's rulers, 0 to 17 (as declared), which the section writers apply and
+    ''' nothing else sets, in AutoReportModule.PlainRulers' plain form.
+    ''' </summary>
     Private Sub InitializeOutput()
-        ' Stand-in: the first commit holds no part of this step and nothing beside its caller says what it does.
-        Throw New NotSupportedException("DiagnosticAccuracyModel.InitializeOutput")
+        RulerKinds = AutoReportModule.PlainRulers(17)
     End Sub
 
     Private Sub WriteConditionalEffects()
@@ -54,11 +57,6 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
     Private Sub ComputeModelSummary()
         ' Stand-in: the first commit holds no part of this step and nothing beside its caller says what it does.
         Throw New NotSupportedException("DiagnosticAccuracyModel.ComputeModelSummary")
-    End Sub
-
-    Private Sub WriteSectionHeader()
-        ' Stand-in: the first commit holds no part of this step and nothing beside its caller says what it does.
-        Throw New NotSupportedException("DiagnosticAccuracyModel.WriteSectionHeader")
     End Sub
 
 End Class
