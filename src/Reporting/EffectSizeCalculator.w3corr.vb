@@ -5,7 +5,8 @@ Namespace Reporting
         ''' Writes one report section of the area-under-the-curve procedures (CorrelationAnalysis2,
         ''' CorrelationMatrixBuilder2 and CorrelationMatrixBuilder3), in the plainest form: the layout
         ''' of each section is not in the first commit, so each writes the values it is handed as one
-        ''' table through AutoReportModule.WriteTable3, with the procedure's label as its subheading.
+        ''' table through AutoReportModule.WriteTable3 (its AutoReportType form, with the row and column
+        ''' counts set), with the procedure's label as its subheading.
         ''' Section 10 or 11 (always written) gives, for every group and response, the two class
         ''' counts, the area in Totals and its standard error from the diagonal of ScatterMatrix.
         ''' Sections 3 to 7 and 17 to 21 (written when ShowT22 is above 1) give the pairwise
@@ -80,9 +81,20 @@ Namespace Reporting
                     cells(r, c) = rows(r - 1)(c - 1)
                 Next c
             Next r
-            Dim subheadings() As String = Nothing
-            If Len(label) > 0 Then subheadings = New String() {Nothing, label}
-            AutoReportModule.WriteTable3("", Nothing, cells, subheadings, header)
+            Dim data As New AutoReportModule.AutoReportType
+            data.TableData = cells
+            data.NumRows = rows.Count
+            data.NumColumns = numCols
+            data.DefaultColumnJustification = MatrixPrintHelpers.Defaults.Center
+            data.DefaultAutoDecimalFormat = AutoReportModule.AutoDecimalFormatSpec.None2
+            data.Precision = ZENDEZO.Enums._Precision.[Double]
+            data.TableColumnSpacingMultFactor = 1.0F
+            If Len(label) > 0 Then
+                data.Subheadings1 = New Object() {Nothing, label}
+                data.NumSubheadings1 = 1
+                data.Subheading1ColumnSpacingMultFactor = 0.25F
+            End If
+            AutoReportModule.WriteTable3(data, header)
         End Sub
 
         ''' <summary>A value in the section's format; -1.7E+308 (not computable) stays blank.</summary>
