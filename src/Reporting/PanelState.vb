@@ -15,7 +15,7 @@ Friend NotInheritable Class PanelState
     Private reportIndex As Integer
     Private header As Reporting2.HeType
     Private sections(1) As Reporting2.SectionListType
-    Private results As Calculation.ResultSet
+    Private results As ResultHolder.ResultSet
     Private panelItems() As Object
     Private rulers() As Reporting2.RulerType
     Private messages() As String

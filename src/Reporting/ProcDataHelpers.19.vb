@@ -306,7 +306,7 @@ Partial Module ProcDataHelpers
 				Exit Sub
 			End If
 
-			CheckFormItems()
+			ReviewItemsToStore()
 			If FormError <> "" Then
 				Exit Sub
 			End If

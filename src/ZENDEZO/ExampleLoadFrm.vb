@@ -54,7 +54,7 @@ Public NotInheritable Class ExampleLoadFrm
         Call Reporting.ImageFactory.Positioning_Routine(Me, False)
 
         ' Set File Name Search into the search address.
-        ModuleName = Common1.Module_Directory & IdNum
+        ModuleName = My.Resources.MODULE_PATH & IdNum
         ' This constructor takes its base folder from ImportFileName, and its list stays
         ' single-column.
         Me.NewSearchFrmPath = Reporting.GlobalSettings.ImportFileName

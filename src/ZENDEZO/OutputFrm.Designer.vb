@@ -342,9 +342,9 @@ Partial Public NotInheritable Class OutputFrm
         Return ButtonTwo
     End Function
 
-    Friend ReadOnly Property Editor As TXTextControl.TextControl
+    Friend ReadOnly Property Editor As OutputFileHandler
         Get
-            Return textControl1
+            Return _outputFileHandler
         End Get
     End Property
 

@@ -252,10 +252,10 @@ Partial Public NotInheritable Class ProbPlotFrm
                 ' Both reset buttons of a pair run the same action and share one code.
                 Case BtnResetHorz1.Name, BtnResetHorz2.Name
                     _operationCode = 217
-                    AxisHelper.EditAxisNumberPosition(_probPlot.Axis(2), _probPlot.Axis(3), _counter11, _counter13, "", FormTypeIndex, False)
+                    AxisHelper.EditAxisGrids(_probPlot.Axis(2), _probPlot.Axis(3), _counter11, _counter13, "", FormTypeIndex, False)
                 Case BtnResetVert1.Name, BtnResetVert2.Name
                     _operationCode = 218
-                    AxisHelper.EditAxisNumberPosition(_probPlot.Axis(0), _probPlot.Axis(1), _counter12, _counter14, "", FormTypeIndex, False)
+                    AxisHelper.EditAxisGrids(_probPlot.Axis(0), _probPlot.Axis(1), _counter12, _counter14, "", FormTypeIndex, False)
                 Case BtnMeta1.Name
                     _operationCode = 219
                     PlotFormFactory.ShowAxisExtendDialog(_probPlot.Meta, "", FormTypeIndex)

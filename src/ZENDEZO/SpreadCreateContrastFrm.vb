@@ -232,7 +232,7 @@ Public NotInheritable Class SpreadCreateContrastFrm
                             ' The match ignores case. FirstRow becomes the 1-based level index and
                             ' is passed on as RefIndex, so it must still be 0 when no level
                             ' matches.
-                            If DuplicateChecker.ValuesEqual(Values.DataKind.Text, UCase(settings.Subtitle), UCase(settings.Cells(iVar, iLevel))) Then
+                            If DuplicateChecker.ValuesEqual(Values.DataKind.Secondary, UCase(settings.Subtitle), UCase(settings.Cells(iVar, iLevel))) Then
                                 settings.FirstRow = iLevel
                                 Exit For
                             End If

@@ -106,7 +106,7 @@ Partial Public NotInheritable Class ToolbarPopupFrm
          Case PopupState.GroupBy
             AllPagesCheck.Checked = Reporting.AppHost.ActiveDataFactory.GetActiveForm().GroupSettings.GroupByON
             TopBorderPanel.Visible = True
-            Reporting.ProcDataHelpers.ApplyGrouping(Enums.ProcessKind.None, True, False, groupInfo)
+            Reporting.ProcDataHelpers.ApplyGrouping(Enums.PanelKind.None, True, False, groupInfo)
             ' With no group-by columns, fixed strings from the string table replace the count and
             ' the column list.
             If groupInfo.NumGroupByColumns > 0 Then

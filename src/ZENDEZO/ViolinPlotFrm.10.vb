@@ -108,7 +108,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                     Me._violinPlot.HP.BinNumMaxStr = CType(TextBox30, TextBox).Text
                 Else
                     IndexY = Me._violinPlot.Legend.GroupOrder(GetCheckList1().SelectedIndex + 1)
-                    YTitle(IndexY)
+                    BuildGroupLabCombo(IndexY)
                 End If
                 ' Redraws once after each applied edit.
                 Call Me.RunPlotWorker()
