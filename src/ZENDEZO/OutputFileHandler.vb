@@ -24,6 +24,12 @@ Friend NotInheritable Class OutputFileHandler
         _owner = owner
     End Sub
 
+    ''' <summary>The text control of the document: TextControl, or the window's own before its Load sets it.</summary>
+    Private Function Document() As TXTextControl.TextControl
+        If TextControl Is Nothing Then TextControl = _owner.textControl1
+        Return TextControl
+    End Function
+
     ''' <summary>
     ''' Lists the recent files under RecentFilesMenuItem, newest first; a click opens that file in
     ''' the window.
@@ -84,7 +90,7 @@ Friend NotInheritable Class OutputFileHandler
                 DocumentFileName = dialog.FileName
             End Using
         End If
-        TextControl.Load(DocumentFileName, TXTextControl.StreamType.RichTextFormat)
+        Document().Load(DocumentFileName, TXTextControl.StreamType.RichTextFormat)
         DocumentDirty = False
         AddRecentFile(DocumentFileName)
         Return True
@@ -98,7 +104,7 @@ Friend NotInheritable Class OutputFileHandler
         If saveAs OrElse DocumentFileName Is Nothing OrElse DocumentFileName = "" Then
             Return FileSaveAs()
         End If
-        TextControl.Save(DocumentFileName, TXTextControl.StreamType.RichTextFormat)
+        Document().Save(DocumentFileName, TXTextControl.StreamType.RichTextFormat)
         DocumentDirty = False
         Return System.Windows.Forms.DialogResult.OK
     End Function
@@ -114,7 +120,7 @@ Friend NotInheritable Class OutputFileHandler
             End If
             DocumentFileName = dialog.FileName
         End Using
-        TextControl.Save(DocumentFileName, TXTextControl.StreamType.RichTextFormat)
+        Document().Save(DocumentFileName, TXTextControl.StreamType.RichTextFormat)
         DocumentDirty = False
         AddRecentFile(DocumentFileName)
         Return System.Windows.Forms.DialogResult.OK
@@ -129,7 +135,7 @@ Friend NotInheritable Class OutputFileHandler
             If dialog.ShowDialog(_owner) <> System.Windows.Forms.DialogResult.OK Then
                 Exit Sub
             End If
-            TextControl.Save(dialog.FileName, TXTextControl.StreamType.PlainText)
+            Document().Save(dialog.FileName, TXTextControl.StreamType.PlainText)
         End Using
     End Sub
 
