@@ -1,0 +1,12 @@
+Namespace Reporting
+	''' <summary>
+	''' The procedure window's entry for this procedure (PanelFrm.RunProcedure creates the class and
+	''' calls RunAnalysis).
+	''' </summary>
+	Friend NotInheritable Class ExactRateReport
+		Friend Sub RunAnalysis(ByRef procId As Integer, ByRef panelObjs As Reporting2.PanelObjType(), ByRef panel As ZENDEZO.PanelFrm)
+			' Stand-in: the first commit holds no part of this procedure and nothing beside its caller says what it computes.
+			Throw New NotSupportedException("ExactRateReport.RunAnalysis")
+		End Sub
+	End Class
+End Namespace

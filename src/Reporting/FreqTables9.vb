@@ -1,0 +1,12 @@
+Namespace Reporting
+	''' <summary>
+	''' The procedure window's entry for this procedure (PanelFrm.RunProcedure creates the class and
+	''' calls RunAnalysis).
+	''' </summary>
+	Friend NotInheritable Class FreqTables9
+		Friend Sub RunAnalysis(ByRef procId As Integer, ByRef panelObjs As Reporting2.PanelObjType(), ByRef panel As ZENDEZO.PanelFrm)
+			' Stand-in: the first commit holds no part of this procedure and nothing beside its caller says what it computes.
+			Throw New NotSupportedException("FreqTables9.RunAnalysis")
+		End Sub
+	End Class
+End Namespace
