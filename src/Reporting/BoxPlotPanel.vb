@@ -1,12 +1,52 @@
 Namespace Reporting
 	''' <summary>
-	''' The procedure window's entry for this procedure (PanelFrm.RunProcedure creates the class and
-	''' calls LoadChart).
+	''' The 3D bar and line charts of the procedure window: 309 and 310 (3D bar charts, one and two
+	''' factors), 314 and 315 (3D line charts, one and two factors), laid out as the bar charts of
+	''' BoxPlotBuilder3 (DialogLayouts2, PageBuilder2): the variables in slot 1, the label variable
+	''' in slot 2, the plot command in slot 6 and its edit box in slot 7. The panel is read as
+	''' BoxPlotBuilder3 reads it, and the data go to BarChart3DBuilder.ShowNotesAndEditor, which
+	''' opens BarChart3DFrm when the panel asks to edit the plot during the run.
 	''' </summary>
 	Friend NotInheritable Class BoxPlotPanel
+		Dim plotCount As Integer
+		Dim plotNames As String()
+		Dim formType As ZENDEZO.Enums._FormType
+		Dim plotKind As BarChartRenderer.PlotKind
+		Dim panelObjs As Reporting2.PanelObjType()
+		Dim panel As ZENDEZO.PanelFrm
+
 		Friend Sub LoadChart(ByVal formType As ZENDEZO.Enums._FormType, ByVal plotKind As BarChartRenderer.PlotKind, ByRef procId As Integer, ByRef panelObjs As Reporting2.PanelObjType(), ByRef panel As ZENDEZO.PanelFrm)
-			' Stand-in: the first commit holds no part of this procedure and nothing beside its caller says what it computes.
-			Throw New NotSupportedException("BoxPlotPanel.LoadChart")
+			' The procedure window passes the paired t-test names for the one- and two-factor
+			' charts; the 3D bar chart form knows them as BarChart3DFrm1 and BarChart3DFrm2.
+			Select Case formType
+				Case ZENDEZO.Enums._FormType.PairedTTestEquivSup
+					Me.formType = ZENDEZO.Enums._FormType.BarChart3DFrm1
+				Case ZENDEZO.Enums._FormType.PairedTTestSup
+					Me.formType = ZENDEZO.Enums._FormType.BarChart3DFrm2
+				Case Else
+					Me.formType = formType
+			End Select
+			Me.plotKind = plotKind
+			Me.panelObjs = panelObjs
+			Me.panel = panel
+			BoxPlotBuilder5.RunPlotSteps(AddressOf DrawCharts)
+		End Sub
+
+		Private Sub DrawCharts()
+			Dim table As BoxPlotBuilder3.ChartTable
+			If Not BoxPlotBuilder3.ReadChartTable(panelObjs, 2, table) Then Return
+			If formType = ZENDEZO.Enums._FormType.BarChart3DFrm2 Then
+				Dim plotIn As LegendDrawing.BoxPlotInStructure
+				BoxPlotBuilder3.LoadChartData(table, 0, plotIn)
+				BarChart3DBuilder.ShowNotesAndEditor(formType, plotKind, plotIn.SPL.NumRows, plotIn, plotCount, plotNames, panelObjs(6).V(0), CInt(panelObjs(7).V(0)), panel)
+			Else
+				For k As Integer = 1 To table.NumVars
+					Dim plotIn As LegendDrawing.BoxPlotInStructure
+					BoxPlotBuilder3.LoadChartData(table, k, plotIn)
+					BarChart3DBuilder.ShowNotesAndEditor(formType, plotKind, plotIn.SPL.NumRows, plotIn, plotCount, plotNames, panelObjs(6).V(0), CInt(panelObjs(7).V(0)), panel)
+					ChartHelpers.PollForCancel()
+				Next
+			End If
 		End Sub
 	End Class
 End Namespace
