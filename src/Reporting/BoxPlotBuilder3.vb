@@ -39,12 +39,12 @@ Namespace Reporting
 			Dim table As ChartTable
 			If Not ReadChartTable(panelObjs, 2, table) Then Return
 			If formType = ZENDEZO.Enums._FormType.BarChartFrm2 Then
-				Dim plotIn As LegendDrawing.BoxPlotInStructure
+				Dim plotIn As New LegendDrawing.BoxPlotInStructure
 				LoadChartData(table, 0, plotIn)
 				BarChartRenderer.ShowPlotEditor(formType, plotKind, plotIn.SPL.NumRows, plotIn, plotCount, plotNames, panelObjs(6).V(0), CInt(panelObjs(7).V(0)), panel)
 			Else
 				For k As Integer = 1 To table.NumVars
-					Dim plotIn As LegendDrawing.BoxPlotInStructure
+					Dim plotIn As New LegendDrawing.BoxPlotInStructure
 					LoadChartData(table, k, plotIn)
 					BarChartRenderer.ShowPlotEditor(formType, plotKind, plotIn.SPL.NumRows, plotIn, plotCount, plotNames, panelObjs(6).V(0), CInt(panelObjs(7).V(0)), panel)
 					ChartHelpers.PollForCancel()

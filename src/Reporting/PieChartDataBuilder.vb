@@ -24,7 +24,7 @@ Namespace Reporting
 			Dim table As BoxPlotBuilder3.ChartTable
 			If Not BoxPlotBuilder3.ReadChartTable(panelObjs, 3, table) Then Return
 			For k As Integer = 1 To table.NumVars
-				Dim pieIn As LegendStructures.PieChartInType
+				Dim pieIn As New LegendStructures.PieChartInType
 				LoadPieData(table, k, pieIn)
 				DrawPie(pieIn)
 				ChartHelpers.PollForCancel()
