@@ -516,6 +516,8 @@ Namespace FarPoint.Win.Spread
         Public Property Buttons As FpScrollBarButtonCollection
         Public Property Name As String = ""
         Public Property Renderer As FlatScrollBarRenderer
+        ''' <summary>The system's scroll-bar width, which the grid keeps free beside its cells.</summary>
+        Public ReadOnly Property Width As Integer = SystemInformation.VerticalScrollBarWidth
     End Class
 #End Region
 
