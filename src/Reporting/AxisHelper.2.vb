@@ -442,7 +442,7 @@ Partial Module AxisHelper
       Dim jj As Integer
       For jj = 1 To pErr0.SeriesCount
          With pErr0.Series(jj)
-            Call DrawPointSegment(dataRows, line, .Capacity, .Points, .Bounds, g)
+            Call LineDraw(dataRows, line, .Capacity, .Points, .Bounds, g)
          End With
       Next
    End Sub
@@ -454,7 +454,7 @@ Partial Module AxisHelper
                                            ByVal pp() As Point, ByVal xyRange As XYMinMaxType,
                                            ByRef g As Graphics)
 
-      Call DrawPointSegment(dataRows, GetLineFormat(currentLine, lineGrp), numLine, pp, xyRange, g)
+      Call LineDraw(dataRows, GetLineFormat(currentLine, lineGrp), numLine, pp, xyRange, g)
    End Sub
 
    ''' <summary>

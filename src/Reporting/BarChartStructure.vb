@@ -119,7 +119,7 @@ Partial Module BarChartRenderer
 
             Dim ErrType As Integer = CellClassifier.ChooseByFlag(NumFactors, 0, 2)
 
-            Call Set_BarPlotDefaults(PlotType, NumFactors, BarS)
+            Call SetBarStyle(PlotType, NumFactors, BarS)
 
             ' Assigned after Set_BarPlotDefaults, so this value overrides whatever that call
             ' leaves in ShowBarChart.

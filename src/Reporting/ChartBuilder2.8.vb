@@ -155,7 +155,7 @@ Partial Friend NotInheritable Class ChartBuilder2
                     StyleMapper.AppendLine(_panel.RichTextBox_Notes, StringTable.ReadString(570508) & CStr(_index))
                 End If
                 If CurrentIndex = Abs(XbarTypeArray(_index).Segment) Then
-                    EvaluateSignals(CurrentIndex, _index, ColumnIndex, _parameters, _meanTable, ScaleFactors, CenterFactors, CenterFactorsAlt, XbarTypeArray, _runLengths, _panel)
+                    EvaluateRules(CurrentIndex, _index, ColumnIndex, _parameters, _meanTable, ScaleFactors, CenterFactors, CenterFactorsAlt, XbarTypeArray, _runLengths, _panel)
                     ' The lowest-numbered rule that fired is recorded and the rest are skipped.
                     For _panelIndex = 1 To _tickIndex
                         If _runLengths(_panelIndex) <> 0 Then

@@ -228,7 +228,7 @@ Partial Friend NotInheritable Class ChartCalculator2
 
                 If _chartIndex = Math.Abs(_chartPoints(_subgroupIndex).Segment) Then
 
-                    EvaluateSignals(_chartIndex, _subgroupIndex, _columnIndex, _chartParams, _designMatrix, _centerLineValues, _covarianceMatrix, _centerMatrix, _chartPoints, _baselineIndices, _panel)
+                    EvaluateRules(_chartIndex, _subgroupIndex, _columnIndex, _chartParams, _designMatrix, _centerLineValues, _covarianceMatrix, _centerMatrix, _chartPoints, _baselineIndices, _panel)
 
                     For _headerRowCount = 1 To _rulerIndex
 

@@ -12,7 +12,7 @@ Partial Friend Module ChartPresets
             ' NumSyms sizes Legend.GroupOrder and Legend.GLab below. The group texts written to
             ' GLab(1) to GLab(3) need it to be at least 3.
             NumSyms = 3
-            PlotStyle()
+            [Default]()
             ShowMeanSymbols = _YesNo.Yes
             AxisHelper.ConfigureSymbol(InControlSymbol, _SymbolShapes.Untitled3, Color.Green)
             AxisHelper.ConfigureSymbol(OutofControlSymbol, _SymbolShapes.Untitled3, Color.Red)
@@ -117,7 +117,7 @@ Partial Friend Module ChartPresets
             For I As Int32 = 0 To NumOrder
                 Order(I) = I
             Next I
-            ResetDefaultOrderOptions()
+            CreateOrderDisplayed()
             ' Each array gets 1001 slots, indexes 0 to 1000.
             ReDim ExtraLines(1000)
             ReDim ExtraLineAddEnds(1000)

@@ -16,7 +16,7 @@ Partial Module ChartPresets
 			If n <= 10 Then
 				ApplyDefaults()
 			Else
-				Init()
+				[Default]()
 				Dim i As Integer = 0
 				PlotRenderer3.ResetAxisParams(3, Axis)
 				ReDim GridLine1(1)
@@ -77,7 +77,7 @@ Partial Module ChartPresets
 				Next x
 				' BuildSubOrder must run after the Order loop, because it works from the Order
 				' values just read.
-				BuildSubOrder()
+				CreateOrderDisplayed()
 				i = i + 1
 				' PD's own fields are joined with LocalizedTextSeventyFour. The whole PD string is
 				' read back as this single field, so that delimiter must not split under

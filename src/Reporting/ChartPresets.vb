@@ -18,7 +18,7 @@ Namespace Reporting
             Dim yValue As Double
             ' Resets the output plot before any field is set, so nothing from a previous render
             ' carries over.
-            plot.Initialize()   'init QCPlotType
+            plot.ApplyDefaults()   'init QCPlotType
             Call InitializeMetaData(plot.Meta, plot.PD)
             plot.PD.NumGroups = plotIn.SPL.NumGroups
             ' plotIn is passed ByRef, so the caller also receives the default file name.
@@ -93,7 +93,7 @@ Namespace Reporting
                     ' Outside print viewing every present value is counted as in bounds, whatever
                     ' the axis limits. Only in that case is the data later rescaled to the final
                     ' axes.
-                    allInBounds = (plotIn.SPL.GraphicsInitType <> GraphicsInitType.PrintViewing)
+                    allInBounds = (plotIn.SPL.GraphicsInitType <> ZENDEZO.Enums._GraphicsInitType.ChangesNoNewPlot)
 
                     For lineIndex As PlotLineIndex = 0 To plot.MaxDataIndex
                         ' Lines not in ActiveLines keep NumGroups = 0 and no Groups array. Later

@@ -355,7 +355,7 @@ Partial Module ContourRenderer
                         ' Each area is filled under the current clip and only then excluded. Later
                         ' groups therefore paint only outside the areas already filled, so the
                         ' loop order decides which fill shows where areas overlap.
-                        Call AxisHelper.DrawFilledPolygon(0, 0, plot.ContourLines.Line.Group(.Kind).Fill, lastIndex, points, minMax, gr)
+                        Call LegendDrawing.DrawFilledPolygon(0, 0, plot.ContourLines.Line.Group(.Kind).Fill, lastIndex, points, minMax, gr)
                         path = New Drawing2D.GraphicsPath(points, pointTypes)
                         clipRegion = New Region(path)
                         ' The exclusions stay on gr after this sub returns, so later drawing on gr

@@ -187,7 +187,7 @@ Namespace Reporting
                     ' Only subgroups whose absolute segment matches the current segment are
                     ' evaluated in this pass.
                     If CurrentSubgroup = Math.Abs(_subgroups(DecimalPlaces).Segment) Then
-                        ComputeLimitsAndRules(CurrentSubgroup, DecimalPlaces, ColumnIndex, _chartParams, Projection, CountMatrix, Matrix, AltCenterMatrix, _subgroups, Buckets, _panel)
+                        EvaluateRules(CurrentSubgroup, DecimalPlaces, ColumnIndex, _chartParams, Projection, CountMatrix, Matrix, AltCenterMatrix, _subgroups, Buckets, _panel)
                         For PanelIndex = 1 To Rows
                             ' The first non-zero bucket wins, so the lowest-numbered rule that
                             ' fired is recorded.

@@ -5,8 +5,8 @@ Namespace Reporting
     Partial Friend NotInheritable Class ControlChartBuilder2
 
         Private Sub BuildChartData()
-            Call FindRowLimits(_parameters.RowStop, _parameters.CalcRows)
-            Call FindRowLimits(_parameters.RowStop, _parameters.ChartRows)
+            Call ControlChartRules.SetRowRange(_parameters.RowStop, _parameters.CalcRows)
+            Call ControlChartRules.SetRowRange(_parameters.RowStop, _parameters.ChartRows)
 
             _parameters.First = _parameters.CalcRows.First
             _parameters.Last = _parameters.CalcRows.Last
@@ -345,7 +345,7 @@ Namespace Reporting
                     ' A row must pass both the display filter and CellOK before its values are
                     ' loaded.
                     If FilterEvaluator.CanShowRow(_iterationLimit, True) Then
-                        _isRowIncluded = CellOK(_iterationLimit)
+                        _isRowIncluded = CellClassifier.IsRowIncluded(_iterationLimit)
                         If _isRowIncluded Then
                             ProcDataHelpers.LoadRowValuesOrBlank(_iterationLimit, _labelIndex, _valueTypes, _tagValues, _columnCount)
                             If _columnCount <> 0 Then

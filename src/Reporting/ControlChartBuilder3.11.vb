@@ -139,7 +139,7 @@ Namespace Reporting
                         StyleMapper.AppendLine(_panel.RichTextBox_Notes, StringTable.ReadString(570508) & CStr(_segmentIndex2))
                     End If
                     If _segmentIndex = Math.Abs(_segments(_segmentIndex2).Segment) Then
-                        EvaluateRunRules(_segmentIndex, _segmentIndex2, _chartColumn, _chartParams, _centerLineTable, _scaleFactors, _centerGrid, _interceptMatrix, _segments, _bandIndexes, _panel)
+                        EvaluateRules(_segmentIndex, _segmentIndex2, _chartColumn, _chartParams, _centerLineTable, _scaleFactors, _centerGrid, _interceptMatrix, _segments, _bandIndexes, _panel)
                         ' Only the lowest-numbered rule that fired is recorded for the subgroup.
                         For _rawIndex = 1 To _rulerIndex
                             If _bandIndexes(_rawIndex) <> 0 Then

@@ -337,7 +337,7 @@ Namespace Reporting
 			If Len(_errorMessage) > 0 Then GoTo skip
 			_focusIndex = 1
 			_selectedIndex = 1
-			Call ScreenReportText()
+			Call ShowNotesAndPlot()
 			_statusMessage = ""
 
 			' Reloads the row selection for the second pass. Keep and remove values come from
@@ -443,7 +443,7 @@ Namespace Reporting
 			Call WriteChartRows()
 			If Len(_errorMessage) > 0 Then GoTo skip
 			Call PrintXbar()
-			Call ScreenReportText()
+			Call ShowNotesAndPlot()
 			Call ProcDataHelpers.WriteReportHeader(_panelForm, _heInfo, "")
 			_panelForm.BuildProcSettingsReport(1, _heInfo)
 Cancel:

@@ -45,7 +45,7 @@ Namespace Reporting
                 ' Cancellation is polled every 100 rows to keep long tables responsive.
                 If _endRow Mod 100 = 0 Then ChartHelpers.PollForCancel()
                 If FilterEvaluator.CanShowRow(_endRow, True) Then
-                    _isLocked = RowLV(_endRow)
+                    _isLocked = CellClassifier.IsRowIncluded(_endRow)
                     If _isLocked Then
                         ProcDataHelpers.LoadRowValuesOrBlank(_endRow, _flagMask, _valueItems, _tableValues, _startRow)
                         ' _startRow counts blank values after loading. A blank label or

@@ -738,7 +738,7 @@ Errorblock:
 
                     If SegIndex = Math.Abs(.Segment) Then
 
-                        Plots.TestRuns(SegIndex, ObsIndex, RuleCount, Parms(1), XCalcs, RuleHits, panel)
+                        ControlChartRules.EvaluateRules(SegIndex, ObsIndex, RuleCount, Parms(1), XCalcs, RuleHits, panel)
                         .RunId = ""
                         RunCount = 0
                         For i = 1 To 5

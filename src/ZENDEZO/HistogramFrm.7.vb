@@ -202,35 +202,35 @@ Partial Public Class HistogramFrm
 				
 			Case GetButton01.Name
 				_intSetting3 = 201
-				Reporting.AxisHelper.ShowTickmarkDialog(0, GetButton01, _histogram.Axis(0).Line, _histogram.Axis(0).TickMajor, Reporting.ResourceStrings.ReadString(50646), 0, _formTypeCode)
+				Reporting.AxisHelper.EditTickmarks(0, GetButton01, _histogram.Axis(0).Line, _histogram.Axis(0).TickMajor, Reporting.ResourceStrings.ReadString(50646), 0, _formTypeCode)
 				
 			Case Button8.Name
 				_intSetting3 = 202
-				Reporting.AxisHelper.ShowTickmarkDialog(0, Button8, _histogram.Axis(0).Line, _histogram.Axis(0).TickMinor, Reporting.ResourceStrings.ReadString(50695), 0, _formTypeCode)
+				Reporting.AxisHelper.EditTickmarks(0, Button8, _histogram.Axis(0).Line, _histogram.Axis(0).TickMinor, Reporting.ResourceStrings.ReadString(50695), 0, _formTypeCode)
 				
 			Case Button12.Name
 				_intSetting3 = 203
-				Reporting.AxisHelper.ShowTickmarkDialog(0, Button12, _histogram.Axis(1).Line, _histogram.Axis(1).TickMajor, Reporting.ResourceStrings.ReadString(50744), 0, _formTypeCode)
+				Reporting.AxisHelper.EditTickmarks(0, Button12, _histogram.Axis(1).Line, _histogram.Axis(1).TickMajor, Reporting.ResourceStrings.ReadString(50744), 0, _formTypeCode)
 				
 			Case Button6.Name
 				_intSetting3 = 204
-				Reporting.AxisHelper.ShowTickmarkDialog(0, Button6, _histogram.Axis(1).Line, _histogram.Axis(1).TickMinor, Reporting.ResourceStrings.ReadString(50795), 0, _formTypeCode)
+				Reporting.AxisHelper.EditTickmarks(0, Button6, _histogram.Axis(1).Line, _histogram.Axis(1).TickMinor, Reporting.ResourceStrings.ReadString(50795), 0, _formTypeCode)
 				
 			Case GetButton13.Name
 				_intSetting3 = 205
-				Reporting.AxisHelper.ShowTickmarkDialog(0, GetButton13, _histogram.Axis(2).Line, _histogram.Axis(2).TickMajor, Reporting.ResourceStrings.ReadString(50846), 1, _formTypeCode)
+				Reporting.AxisHelper.EditTickmarks(0, GetButton13, _histogram.Axis(2).Line, _histogram.Axis(2).TickMajor, Reporting.ResourceStrings.ReadString(50846), 1, _formTypeCode)
 				
 			Case GetButton9.Name
 				_intSetting3 = 206
-				Reporting.AxisHelper.ShowTickmarkDialog(0, GetButton9, _histogram.Axis(2).Line, _histogram.Axis(2).TickMinor, Reporting.ResourceStrings.ReadString(50893), 1, _formTypeCode)
+				Reporting.AxisHelper.EditTickmarks(0, GetButton9, _histogram.Axis(2).Line, _histogram.Axis(2).TickMinor, Reporting.ResourceStrings.ReadString(50893), 1, _formTypeCode)
 				
 			Case GetButton16.Name
 				_intSetting3 = 207
-				Reporting.AxisHelper.ShowTickmarkDialog(0, GetButton16, _histogram.Axis(3).Line, _histogram.Axis(3).TickMajor, Reporting.ResourceStrings.ReadString(50940), 1, _formTypeCode)
+				Reporting.AxisHelper.EditTickmarks(0, GetButton16, _histogram.Axis(3).Line, _histogram.Axis(3).TickMajor, Reporting.ResourceStrings.ReadString(50940), 1, _formTypeCode)
 				
 			Case GetButton8.Name
 				_intSetting3 = 208
-				Reporting.AxisHelper.ShowTickmarkDialog(0, GetButton8, _histogram.Axis(3).Line, _histogram.Axis(3).TickMinor, Reporting.ResourceStrings.ReadString(50993), 1, _formTypeCode)
+				Reporting.AxisHelper.EditTickmarks(0, GetButton8, _histogram.Axis(3).Line, _histogram.Axis(3).TickMinor, Reporting.ResourceStrings.ReadString(50993), 1, _formTypeCode)
 				
 			' Either button opens one editor that covers axes 2 and 3 together.
 			Case GetButton10.Name, GetButton7.Name
@@ -239,7 +239,7 @@ Partial Public Class HistogramFrm
 				
 			Case Button9.Name, Button7.Name
 				_intSetting3 = 218
-				Reporting.AxisHelper.LogScale(_histogram.Axis(0), _histogram.Axis(1), _hasAxis01Major, _hasAxis01Minor, Reporting.ResourceStrings.ReadString(51463), _formTypeCode, False)
+				Reporting.AxisHelper.EditAxisGrids(_histogram.Axis(0), _histogram.Axis(1), _hasAxis01Major, _hasAxis01Minor, Reporting.ResourceStrings.ReadString(51463), _formTypeCode, False)
 				
 			Case Button5.Name
 				_intSetting3 = 219

@@ -1,0 +1,18 @@
+Namespace Reporting
+Partial Class ControlChartBuilder2
+
+    ''' <summary>
+    ''' The report's rulers, 0 to the highest the class declares, in AutoReportModule.PlainRulers'
+    ''' plain form: set up after the document is reset, before the titles, as the other chart
+    ''' builders do.
+    ''' </summary>
+    Private Sub InitializeReport()
+        _rulers = AutoReportModule.PlainRulers(UBound(_rulers))
+    End Sub
+
+    ''' <summary>The run-rule exceptions of the current segment, under its title (ControlChartRules.WriteExceptionsSection).</summary>
+    Private Sub WriteExceptionReport()
+        ControlChartRules.WriteExceptionsSection(_currentTitle, _bandCount, _parameters, _points, _heatType)
+    End Sub
+End Class
+End Namespace
