@@ -24,7 +24,7 @@ Partial Module HistogramAxis
             For group As Integer = firstGroup To Math.Min(parms.NumGroups, densities.XY.GetUpperBound(0))
                 Dim trace(points - 1) As PointF
                 For k As Integer = 1 To points
-                    trace(k - 1) = New PointF(CSng(xIntercept + xSlope * densities.XY(group, k).X), CSng(yIntercept + ySlope * densities.XY(group, k).Y))
+                    trace(k - 1) = New PointF(CSng(xIntercept + xSlope * densities.XY(group, k).knot), CSng(yIntercept + ySlope * densities.XY(group, k).sdens))
                 Next k
                 Dim styleGroup As Integer = Math.Max(1, group)
                 If traceStyle.ActiveFill <> 0 Then

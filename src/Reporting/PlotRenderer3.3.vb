@@ -70,7 +70,7 @@ Partial Module PlotRenderer3
                 GetPenCapAdj(Line.Style.EndArrow, Cap2, Line.Style.Width)
                 If Cap1.CapWidth >= Cap2.CapWidth Then newscale = CType(Cap1.Clone(), PenCapAdjStructure) Else newscale = CType(Cap2.Clone(), PenCapAdjStructure)
                 TPenWidth = PenWidthBase(newscale.LCType, Line.Style.Width)
-                FindPenCenta(Cap1.CapLength, Cap2.CapLength, centercap1, centercap2)
+                GetCapAdjustments(Cap1.CapLength, Cap2.CapLength, centercap1, centercap2)
                 kp = SpecialFunctions.Add(Cap1.CapWidth, Cap2.CapWidth) / 2
                 ' The floor of 1 keeps the band at least Abs(BY2-BY1)+2*TPenWidth+1 high when both
                 ' caps have zero width.
@@ -199,7 +199,7 @@ Partial Module PlotRenderer3
                 GetPenCapAdj(Line.Group(sn).Style.EndArrow, Cap2, Line.Group(sn).Style.Width)
                 If Cap1.CapWidth >= Cap2.CapWidth Then newscale = CType(Cap1.Clone(), PenCapAdjStructure) Else newscale = CType(Cap2.Clone(), PenCapAdjStructure)
                 TPenWidth = PenWidthBase(newscale.LCType, Line.Group(sn).Style.Width)
-                FindPenCenta(Cap1.CapLength, Cap2.CapLength, centercap1, centercap2)
+                GetCapAdjustments(Cap1.CapLength, Cap2.CapLength, centercap1, centercap2)
                 kp = SpecialFunctions.Add(Cap1.CapWidth, Cap2.CapWidth) / 2
                 If kp <= 0 Then kp = 1
                 OutFillStructure.Bounds.X = (SpecialFunctions.CountCombinations(Points.BX1, Points.BX2) - centercap1 * TPenWidth - 0.5)
