@@ -19,5 +19,15 @@ Partial Class ControlChartBuilder3
     Private Sub WriteEwmaSection()
         ControlChartRules.WriteExceptionsSection(_chartSuffix, _segmentIndex, _chartParams, _segments, _heterogeneityKind)
     End Sub
+
+    ''' <summary>The subgroup count of the response column (ControlChartRules.CountSubgroups).</summary>
+    Private Sub FillXbarArraysAll()
+        ControlChartRules.CountSubgroups(_chartParams, _qualityLevel)
+    End Sub
+
+    ''' <summary>The subgroups' values and labels, read into _cellValues (ControlChartRules.BuildSubgroupGrid).</summary>
+    Private Sub SetUpSigmas()
+        ControlChartRules.BuildSubgroupGrid(_chartParams, _qualityLevel, _cellValues)
+    End Sub
 End Class
 End Namespace

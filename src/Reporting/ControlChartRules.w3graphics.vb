@@ -212,6 +212,166 @@ Partial Module ControlChartRules
         AutoReportModule.ApplyKeepTogetherLayout(he, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
     End Sub
 
+    ''' <summary>
+    ''' Counts the subgroups of the rows First to Last that the filter and the data window's
+    ''' grouping keep, as the subgroup charts read them from one response column: with a
+    ''' subgroup column (SubgroupType 0) a new subgroup starts wherever its non-empty value
+    ''' changes (A, A, B, A gives 3) and SubgroupSize becomes the longest run; with a fixed size
+    ''' the kept rows are cut into blocks of SubgroupSize (at least one subgroup).
+    ''' </summary>
+    Public Sub CountSubgroups(ByRef parms As ChartParameterTypes.QCXbarParmsType, ByRef subgroupCount As Integer)
+        Dim count As Integer = 0
+        Dim longest As Integer = 0
+        If parms.SubgroupType = 0 Then
+            Dim subgroupCell As New Values.ValueType
+            subgroupCell.VarNo = parms.SubgroupVar
+            subgroupCell.InternalType = ZENDEZO.Enums._InternalType.Text
+            Dim awaitingFirst As Boolean = True
+            Dim previous As Object = Nothing
+            Dim run As Integer = 0
+            subgroupCount = 0
+            For row As Integer = parms.First To parms.Last
+                If Not FilterEvaluator.CanShowRow(row, True) OrElse Not CellClassifier.IsRowIncluded(row) Then Continue For
+                subgroupCell.Row = row
+                Dim current As Object = ProcDataHelpers.GetSheetValue(subgroupCell)
+                If awaitingFirst Then
+                    run = 1
+                    longest = 1
+                    previous = current
+                    If CStr(current) <> "" Then awaitingFirst = False
+                    subgroupCount = 1
+                ElseIf CStr(current) <> "" Then
+                    If CStr(current) = CStr(previous) Then
+                        run += 1
+                        If run > longest Then longest = run
+                    Else
+                        run = 1
+                        subgroupCount += 1
+                    End If
+                    previous = current
+                End If
+            Next row
+            parms.SubgroupSize = longest
+        Else
+            subgroupCount = 1
+            For row As Integer = parms.First To parms.Last
+                If Not FilterEvaluator.CanShowRow(row, True) OrElse Not CellClassifier.IsRowIncluded(row) Then Continue For
+                count += 1
+                If count > parms.SubgroupSize Then
+                    count = 1
+                    subgroupCount += 1
+                End If
+            Next row
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Reads the response column into grid(subgroup, 1 to SubgroupSize), one row per subgroup as
+    ''' CountSubgroups counted them, short subgroups padded with the missing value -1.7E+308; the
+    ''' label, point label and upper point label of a subgroup (from its first row) go to columns
+    ''' SubgroupSize + 1, + 2 and + 3. The calculation and chart row ranges are turned from sheet
+    ''' rows into subgroup numbers on the way (their sheet rows kept in rFirstHold and RLastHold).
+    ''' </summary>
+    Public Sub BuildSubgroupGrid(ByRef parms As ChartParameterTypes.QCXbarParmsType, ByVal subgroupCount As Integer, ByRef grid(,) As Object)
+        Dim size As Integer = parms.SubgroupSize
+        ReDim grid(subgroupCount, size + 3)
+        Dim valueCell As New Values.ValueType
+        valueCell.VarNo = parms.RespVar
+        valueCell.InternalType = ZENDEZO.Enums._InternalType.Numeric
+        Dim labelCell As New Values.ValueType
+        labelCell.VarNo = parms.LabelVar
+        labelCell.InternalType = ZENDEZO.Enums._InternalType.Text
+        Dim pointCell As New Values.ValueType
+        pointCell.VarNo = parms.PointLabelVar
+        pointCell.InternalType = ZENDEZO.Enums._InternalType.Text
+        Dim upperCell As New Values.ValueType
+        upperCell.VarNo = parms.PointLabelUpperVar
+        upperCell.InternalType = ZENDEZO.Enums._InternalType.Text
+        Dim subgroupCell As New Values.ValueType
+        subgroupCell.VarNo = parms.SubgroupVar
+        subgroupCell.InternalType = ZENDEZO.Enums._InternalType.Text
+
+        HoldSegmentRows(parms.CalcRows)
+        HoldSegmentRows(parms.ChartRows)
+
+        Dim subgroup As Integer = 0
+        Dim column As Integer = 0
+        Dim previous As Object = Nothing
+        For row As Integer = parms.First To parms.Last
+            Dim kept As Boolean = FilterEvaluator.CanShowRow(row, True) AndAlso CellClassifier.IsRowIncluded(row)
+            If kept Then
+                Dim starts As Boolean
+                If parms.SubgroupType = 0 Then
+                    subgroupCell.Row = row
+                    Dim current As Object = ProcDataHelpers.GetSheetValue(subgroupCell)
+                    If CStr(current) = "" Then
+                        ' A row without a subgroup value adds nothing but still maps its segment.
+                        If subgroup > 0 Then MapSegmentRow(row, subgroup, parms)
+                        Continue For
+                    End If
+                    starts = subgroup = 0 OrElse CStr(current) <> CStr(previous)
+                    previous = current
+                Else
+                    starts = subgroup = 0 OrElse column >= size
+                End If
+                If starts Then
+                    ' The subgroup just ended is padded to SubgroupSize with missing values.
+                    If subgroup > 0 Then PadSubgroup(grid, subgroup, column, size)
+                    subgroup += 1
+                    column = 0
+                    If subgroup > subgroupCount Then Exit For
+                    labelCell.Row = row : pointCell.Row = row : upperCell.Row = row
+                    If parms.LabelVar > 0 Then grid(subgroup, size + 1) = ProcDataHelpers.GetSheetValue(labelCell)
+                    If parms.PointLabelVar > 0 Then grid(subgroup, size + 2) = ProcDataHelpers.GetSheetValue(pointCell)
+                    If parms.PointLabelUpperVar > 0 Then grid(subgroup, size + 3) = ProcDataHelpers.GetSheetValue(upperCell)
+                End If
+                column += 1
+                If column <= size Then
+                    valueCell.Row = row
+                    grid(subgroup, column) = ProcDataHelpers.GetSheetValue(valueCell)
+                End If
+            End If
+            ' Rows the filter removes map to the current subgroup too, so a segment of filtered
+            ' rows still gets a subgroup range.
+            If subgroup > 0 Then MapSegmentRow(row, subgroup, parms)
+        Next row
+        If subgroup > 0 AndAlso subgroup <= subgroupCount Then PadSubgroup(grid, subgroup, column, size)
+    End Sub
+
+    Private Sub PadSubgroup(ByRef grid(,) As Object, ByVal subgroup As Integer, ByVal filled As Integer, ByVal size As Integer)
+        For column As Integer = filled + 1 To size
+            grid(subgroup, column) = -1.7E+308
+        Next column
+    End Sub
+
+    ''' <summary>Keeps a range's sheet rows in rFirstHold and RLastHold and clears rFirst and RLast for the subgroup numbers.</summary>
+    Private Sub HoldSegmentRows(ByRef range As ChartParameterTypes.RowRangeExtType)
+        Dim segments As Integer = range.NumSegments
+        ReDim range.rFirstHold(segments)
+        ReDim range.RLastHold(segments)
+        For i As Integer = 1 To segments
+            If range.rFirst IsNot Nothing AndAlso i <= range.rFirst.GetUpperBound(0) Then range.rFirstHold(i) = range.rFirst(i)
+            If range.RLast IsNot Nothing AndAlso i <= range.RLast.GetUpperBound(0) Then range.RLastHold(i) = range.RLast(i)
+        Next i
+        ReDim range.rFirst(segments)
+        ReDim range.RLast(segments)
+    End Sub
+
+    ''' <summary>Widens the subgroup range of every segment whose sheet rows hold row to include subgroup.</summary>
+    Private Sub MapSegmentRow(ByVal row As Integer, ByVal subgroup As Integer, ByRef parms As ChartParameterTypes.QCXbarParmsType)
+        MapRangeRow(row, subgroup, parms.CalcRows)
+        MapRangeRow(row, subgroup, parms.ChartRows)
+    End Sub
+
+    Private Sub MapRangeRow(ByVal row As Integer, ByVal subgroup As Integer, ByRef range As ChartParameterTypes.RowRangeExtType)
+        For i As Integer = 1 To range.NumSegments
+            If row >= range.rFirstHold(i) AndAlso row <= range.RLastHold(i) Then
+                If range.rFirst(i) = 0 Then range.rFirst(i) = subgroup
+                If subgroup > range.RLast(i) Then range.RLast(i) = subgroup
+            End If
+        Next i
+    End Sub
+
     ''' <summary>The value a rule reads at a subgroup of the segment, False where it has none.</summary>
     Private Function PointValue(ByVal p As ChartParameterTypes.Xbartype, ByVal segment As Integer, ByVal dispersion As Boolean, ByVal rangeChart As Integer, ByRef value As Double) As Boolean
         If System.Math.Abs(p.Segment) <> segment OrElse p.Count <= 0 OrElse p.Missing <> 0 Then Return False

@@ -133,5 +133,44 @@ Partial Module LegendDrawing
         BoxPlotComponents.DrawLayer(code, scene, gr)
     End Sub
 
+    ''' <summary>
+    ''' Draws, in the drawing pass (3) of a percentile plot's legend, the percentile plot's
+    ''' outline under the swatch of each group entry DrawLegendEntries has just drawn, so the
+    ''' entries show the segments' border as the plot does.
+    ''' </summary>
+    Friend Sub DrawPercentileLegendLines(ByVal pass As Integer, ByRef plot As BoxPlotStructure, ByRef gr As Graphics)
+        Dim groups As Integer = If(plot.Formtype = ZENDEZO.Enums._FormType.PercentileFrm2, plot.BD.NumGrp2s, plot.BD.NumGrp1s)
+        DrawEntryOutlines(pass, groups, plot.PTile.OutLine, plot.Legend, gr)
+    End Sub
+
+    ''' <summary>
+    ''' The outline sample under each shown group entry: the entries of this call are the last
+    ''' ones DrawLegendEntries counted, in group order, at the positions it recorded.
+    ''' </summary>
+    Friend Sub DrawEntryOutlines(ByVal pass As Integer, ByVal groups As Integer, ByVal outline As LegendStructures.LineType, ByRef legend As LegendStructures.LegendType, ByRef gr As Graphics)
+        If pass <> 3 OrElse outline.Active = 0 OrElse outline.Line.Group Is Nothing OrElse legend.Entry Is Nothing Then Exit Sub
+        If legend.ShowGroups <> 1 Then Exit Sub
+        Dim shown As New List(Of Integer)
+        For ii As Integer = 1 To legend.NumGLab
+            Dim group As Integer = legend.GroupOrder(ii)
+            If legend.GroupLabels(group).Show <> 0 AndAlso group <= groups Then shown.Add(group)
+        Next ii
+        Dim firstId As Integer = legend.EntryId - shown.Count + 1
+        For k As Integer = 0 To shown.Count - 1
+            Dim id As Integer = firstId + k
+            If id < 0 OrElse id > legend.Entry.GetUpperBound(0) Then Continue For
+            With legend.Entry(id)
+                Dim top As Single = legend.Top + legend.MarginInside(2) + legend.THeightTitle + legend.SpacingBefore + .Vert
+                Dim y As Single = top + Math.Max(.MaxHeight, legend.MaxBoxHeight)
+                Dim x1 As Single = legend.Left + legend.MarginInside(0) + .HortSymbol
+                Dim x2 As Single = x1 + Math.Max(.SymbolSpace, .WidthSymbol)
+                Dim style As LegendStructures.LineStructure = AxisHelper.GetLineFormat(shown(k), outline.Line)
+                Using pen As New Pen(Color.FromArgb(PlotFormFactory.PercentToAlpha(style.Transparency), PlotRenderer3.GetFillColor(style.Fill)), Math.Max(1, style.Style.Width))
+                    gr.DrawLine(pen, x1, y, x2, y)
+                End Using
+            End With
+        Next k
+    End Sub
+
 End Module
 End Namespace

@@ -58,5 +58,14 @@ Partial Module LegendRenderer
         BoxPlotComponents.DrawLayer(code, scene, g)
     End Sub
 
+    ''' <summary>
+    ''' The violin plot's percentile legend lines, as the box plot draws them
+    ''' (LegendDrawing.DrawEntryOutlines): the percentile outline under each group entry.
+    ''' </summary>
+    Public Sub PlotLegendPercentilePlot(ByVal pass As Integer, ByRef plot As ViolinPlotStructure, ByRef g As System.Drawing.Graphics)
+        Dim groups As Integer = If(plot.Formtype = ZENDEZO.Enums._FormType.PercentileFrm2, plot.BD.NumGrp2s, plot.BD.NumGrp1s)
+        LegendDrawing.DrawEntryOutlines(pass, groups, plot.PTile.OutLine, plot.Legend, g)
+    End Sub
+
 End Module
 End Namespace
