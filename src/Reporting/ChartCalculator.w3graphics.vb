@@ -11,9 +11,14 @@ Partial Class ChartCalculator
         Throw New NotSupportedException("ChartCalculator.BuildTallySection")
     End Sub
 
+    ''' <summary>
+    ''' Sets the report's title once, before the first factor's sections (Saturation marks it
+    ''' done): the procedure's title, entry 1 of its string table, as the other procedures
+    ''' title their reports; each factor then sets its own Line1b.
+    ''' </summary>
     Private Sub InitializeText()
-        ' Stand-in: the first commit holds no part of this step and nothing beside its caller says what it sets.
-        Throw New NotSupportedException("ChartCalculator.InitializeText")
+        ChartKind.Ptt.Title = Aliases(1)
+        Saturation = 1
     End Sub
 
     Private Sub WriteGainReport()
