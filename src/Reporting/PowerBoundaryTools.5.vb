@@ -46,7 +46,7 @@ ByRef panel As ZENDEZO.PanelFrm)
                 ' reuse it after IntegrateStageDensity has advanced it.
                 FillDensityGrid(lowerScore(1), upperScore(1), sqrtInfo(1), grid, gridCounts)
             End If
-            ComputeExitProbabilities(grid, gridCounts, lowerScore, upperScore, k, gridWidth, sqrtInfo(k), totalProb(k), upperProb(k), lowerProb(k))
+            ComputeStageProbabilities(grid, gridCounts, lowerScore, upperScore, k, gridWidth, sqrtInfo(k), totalProb(k), upperProb(k), lowerProb(k))
             ' The value written by ComputeExitProbabilities is replaced by its complement.
             totalProb(k) = 1 - totalProb(k)
             ' The last stage needs no density update, because no later stage reads the grid.

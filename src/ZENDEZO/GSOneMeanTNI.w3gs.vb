@@ -1,0 +1,69 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class GSOneMeanTNI
+
+    ''' <summary>
+    ''' Sizes the crossing codes (BoundaryIndexes) and the subject rows (_subjects) that the crossing check and the
+    ''' plots read, one entry for each entry of _looks (look 0 to NumStages + 1). Runs before the report
+    ''' is written.
+    ''' </summary>
+    Private Sub ClearReportMemory()
+        ReDim BoundaryIndexes(UBound(_looks))
+        ReDim _subjects(UBound(_looks))
+    End Sub
+
+    ''' <summary>
+    ''' Runs once every boundary and nominal level is in _looks: fills each look's conditional power
+    ''' for every delta and its prior power, which the report writes for each look.
+    ''' </summary>
+    Private Sub ComputeBoundaries()
+        GroupSequentialModule.ComputeConditionalPowers(_looks)
+    End Sub
+
+    ''' <summary>
+    ''' Simulates the rest of the trial from the looks that hold data (_looks(0).NumStagesData) and
+    ''' writes its tables through ComputeBoundaries.
+    ''' </summary>
+    Private Sub RunSimulation()
+        Dim rowCount As Integer
+        ComputeBoundaries(_looks(0).NumStagesData, rowCount)
+    End Sub
+
+    ''' <summary>
+    ''' Writes the report: for each look from d to the last look that holds data (_looks(0).NumStagesData),
+    ''' the look's sections in the order of the class's parts, then the boundary crossings of that last
+    ''' look and its plots. e returns the row count the last section left.
+    ''' </summary>
+    Private Sub BuildReportSections(ByVal d As Integer, ByRef e As Integer)
+        Dim lastLook As Integer = _looks(0).NumStagesData
+        Dim rowCount As Integer
+        For look As Integer = d To lastLook
+            ReportStage(look, rowCount)
+            WriteBoundaryTable(look, rowCount)
+            WriteBoundaryReport(look, rowCount)
+            WriteBoundaryTable2(look, rowCount)
+            WriteSummaryRows(look, rowCount)
+            WriteGroupRow(look, rowCount)
+            ' The spending sections of the look's design: one for designs 1, 2, 4, 5, 7 and 8; three for
+            ' designs 3, 6 and 9 when OutputMode is 0, else the first of them.
+            Select Case _looks(0).GSDesign
+                Case 1, 2, 4, 5, 7, 8
+                    WriteReport(0, look, rowCount)
+                Case 3, 6, 9
+                    WriteReport(1, look, rowCount)
+                    If OutputMode = 0 Then
+                        WriteReport(2, look, rowCount)
+                        WriteReport(3, look, rowCount)
+                    End If
+            End Select
+            WriteDelays(look, rowCount)
+            WriteStageRows(look, rowCount)
+        Next look
+        e = rowCount
+        CheckBoundaries(lastLook)
+        BuildFirstGsPlot(lastLook)
+        PlotSampleSizeChart(lastLook)
+        PlotInformationChart(lastLook)
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,56 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class GSOneMeanZNI
+
+    ''' <summary>
+    ''' Sizes the crossing codes (CrossedBoundaries) and the subject rows (_subjects) that the crossing check and the
+    ''' plots read, one entry for each entry of Looks (look 0 to NumStages + 1). Runs before the report
+    ''' is written.
+    ''' </summary>
+    Private Sub TitleOutput()
+        ReDim CrossedBoundaries(UBound(Looks))
+        ReDim _subjects(UBound(Looks))
+    End Sub
+
+    ''' <summary>
+    ''' Runs once every boundary and nominal level is in Looks: fills each look's conditional power
+    ''' for every delta and its prior power, which the report writes for each look.
+    ''' </summary>
+    Private Sub ComputePowers()
+        GroupSequentialModule.ComputeConditionalPowers(Looks)
+    End Sub
+
+    ''' <summary>
+    ''' Simulates the rest of the trial from the looks that hold data (Looks(0).NumStagesData) and
+    ''' writes its tables through RunSimulation.
+    ''' </summary>
+    Private Sub FixOverlapping()
+        Dim rowCount As Integer
+        RunSimulation(Looks(0).NumStagesData, rowCount)
+    End Sub
+
+    ''' <summary>
+    ''' Writes the report: for each look from d to the last look that holds data (Looks(0).NumStagesData),
+    ''' the look's sections in the order of the class's parts, then the boundary crossings of that last
+    ''' look and its plots. e returns the row count the last section left.
+    ''' </summary>
+    Private Sub BuildReport(ByVal d As Integer, ByRef e As Integer)
+        Dim lastLook As Integer = Looks(0).NumStagesData
+        Dim rowCount As Integer
+        For look As Integer = d To lastLook
+            WriteStageReport(look, rowCount)
+            WriteBoundaryRows(look, rowCount)
+            WriteBoundaryReport(look, rowCount)
+            WriteMeanTable(look, rowCount)
+            WriteDetailedTable(look, rowCount)
+            ComputeUpperBounds(look, rowCount)
+            WriteSpendRows(look, rowCount)
+            WriteStageRow(look, rowCount)
+        Next look
+        e = rowCount
+        CheckBoundaries(lastLook)
+        BuildZPlot(lastLook)
+        BuildInfoPlot(lastLook)
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,55 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class GSOnePoisson
+
+    ''' <summary>
+    ''' Sizes the crossing codes (BoundaryFlags) and the subject rows (_subjectTypes) that the crossing check and the
+    ''' plots read, one entry for each entry of Looks (look 0 to NumStages + 1). Runs before the report
+    ''' is written.
+    ''' </summary>
+    Private Sub InitializeOutputs()
+        ReDim BoundaryFlags(UBound(Looks))
+        ReDim _subjectTypes(UBound(Looks))
+    End Sub
+
+    ''' <summary>
+    ''' Runs once every boundary and nominal level is in Looks: fills each look's conditional power
+    ''' for every delta and its prior power, which the report writes for each look.
+    ''' </summary>
+    Private Sub FinishBoundaries()
+        GroupSequentialModule.ComputeConditionalPowers(Looks)
+    End Sub
+
+    ''' <summary>
+    ''' Simulates the rest of the trial from the looks that hold data (Looks(0).NumStagesData) and
+    ''' writes its tables through RunPoissonSimulation.
+    ''' </summary>
+    Private Sub OBTSearchOver()
+        Dim rowCount As Integer
+        RunPoissonSimulation(Looks(0).NumStagesData, rowCount)
+    End Sub
+
+    ''' <summary>
+    ''' Writes the report: for each look from d to the last look that holds data (Looks(0).NumStagesData),
+    ''' the look's sections in the order of the class's parts, then the boundary crossings of that last
+    ''' look and its plots. e returns the row count the last section left.
+    ''' </summary>
+    Private Sub RenderReport(ByVal d As Integer, ByRef e As Integer)
+        Dim lastLook As Integer = Looks(0).NumStagesData
+        Dim rowCount As Integer
+        For look As Integer = d To lastLook
+            ReportStage(look, rowCount)
+            WritePoissonBoundaryTable(look, rowCount)
+            WriteBoundaryReport(look, rowCount)
+            WriteMeanRows(look, rowCount)
+            WriteRow(look, rowCount)
+            ComputeBoundaries(look, rowCount)
+            WriteStage(look, rowCount)
+        Next look
+        e = rowCount
+        CheckBoundaries(lastLook)
+        PlotGroupSeqSampleSize(lastLook)
+        PlotGroupSeqInformation(lastLook)
+    End Sub
+
+End Class
+End Namespace

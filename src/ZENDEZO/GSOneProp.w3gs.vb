@@ -1,0 +1,57 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class GSOneProp
+
+    ''' <summary>
+    ''' Sizes the crossing codes (BoundaryCrossings) and the subject rows (_subjects) that the crossing check and the
+    ''' plots read, one entry for each entry of _looks (look 0 to NumStages + 1). Runs before the report
+    ''' is written.
+    ''' </summary>
+    Private Sub SetUp()
+        ReDim BoundaryCrossings(UBound(_looks))
+        ReDim _subjects(UBound(_looks))
+    End Sub
+
+    ''' <summary>
+    ''' Runs once every boundary and nominal level is in _looks: fills each look's conditional power
+    ''' for every delta and its prior power, which the report writes for each look.
+    ''' </summary>
+    Private Sub ConvertEffBndToStage()
+        GroupSequentialModule.ComputeConditionalPowers(_looks)
+    End Sub
+
+    ''' <summary>
+    ''' Simulates the rest of the trial from the looks that hold data (_looks(0).NumStagesData) and
+    ''' writes its tables through WriteDesignReport.
+    ''' </summary>
+    Private Sub CalculateInf()
+        Dim rowCount As Integer
+        WriteDesignReport(_looks(0).NumStagesData, rowCount)
+    End Sub
+
+    ''' <summary>
+    ''' Writes the report: for each look from d to the last look that holds data (_looks(0).NumStagesData),
+    ''' the look's sections in the order of the class's parts, then the boundary crossings of that last
+    ''' look and its plots. e returns the row count the last section left.
+    ''' </summary>
+    Private Sub BuildPrintLayout(ByVal d As Integer, ByRef e As Integer)
+        Dim lastLook As Integer = _looks(0).NumStagesData
+        Dim rowCount As Integer
+        For look As Integer = d To lastLook
+            WriteStageReport(look, rowCount)
+            WriteBoundaryTable(look, rowCount)
+            BuildBoundaryRows(look, rowCount)
+            WriteSummaryReport(look, rowCount)
+            WriteSection(look, rowCount)
+            ApplyDesignLayers(look, rowCount)
+            WriteLookupRows(look, rowCount)
+            WriteStageRow(look, rowCount)
+        Next look
+        e = rowCount
+        FlagBoundaryCrossings(lastLook)
+        BuildGroupSequentialPlotOne(lastLook)
+        BuildSampleSizePlot(lastLook)
+        BuildInformationPlot(lastLook)
+    End Sub
+
+End Class
+End Namespace

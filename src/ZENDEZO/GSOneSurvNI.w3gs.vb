@@ -1,0 +1,69 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class GSOneSurvNI
+
+    ''' <summary>
+    ''' Sizes the crossing codes (ZTypes) and the subject rows (Subjects) that the crossing check and the
+    ''' plots read, one entry for each entry of Looks (look 0 to NumStages + 1). Runs before the report
+    ''' is written.
+    ''' </summary>
+    Private Sub InitializeResults()
+        ReDim ZTypes(UBound(Looks))
+        ReDim Subjects(UBound(Looks))
+    End Sub
+
+    ''' <summary>
+    ''' Runs once every boundary and nominal level is in Looks: fills each look's conditional power
+    ''' for every delta and its prior power, which the report writes for each look.
+    ''' </summary>
+    Private Sub ComputeBoundaryPowers()
+        GroupSequentialModule.ComputeConditionalPowers(Looks)
+    End Sub
+
+    ''' <summary>
+    ''' Simulates the rest of the trial from the looks that hold data (Looks(0).NumStagesData) and
+    ''' writes its tables through WriteStageReport.
+    ''' </summary>
+    Private Sub BuildPowerTable()
+        Dim rowCount As Integer
+        WriteStageReport(Looks(0).NumStagesData, rowCount)
+    End Sub
+
+    ''' <summary>
+    ''' Writes the report: for each look from d to the last look that holds data (Looks(0).NumStagesData),
+    ''' the look's sections in the order of the class's parts, then the boundary crossings of that last
+    ''' look and its plots. e returns the row count the last section left.
+    ''' </summary>
+    Private Sub BuildReport(ByVal d As Integer, ByRef e As Integer)
+        Dim lastLook As Integer = Looks(0).NumStagesData
+        Dim rowCount As Integer
+        For look As Integer = d To lastLook
+            WriteStageSummary(look, rowCount)
+            WriteBoundaryRows(look, rowCount)
+            WriteBoundaryReport(look, rowCount)
+            WriteSummaryRows(look, rowCount)
+            AppendGroupRows(look, rowCount)
+            ' The spending sections of the look's design: one for designs 1, 2, 4, 5, 7 and 8; three for
+            ' designs 3, 6 and 9 when _stageFlag is 0, else the first of them.
+            Select Case Looks(0).GSDesign
+                Case 1, 2, 4, 5, 7, 8
+                    WriteGroupReport(0, look, rowCount)
+                Case 3, 6, 9
+                    WriteGroupReport(1, look, rowCount)
+                    If _stageFlag = 0 Then
+                        WriteGroupReport(2, look, rowCount)
+                        WriteGroupReport(3, look, rowCount)
+                    End If
+            End Select
+            BuildRows(look, rowCount)
+            WriteStageReport2(look, rowCount)
+        Next look
+        e = rowCount
+        MarkBoundaryCrossings(lastLook)
+        BuildBoundaryPlot(lastLook)
+        BuildGroupSeqPlotType2(lastLook)
+        BuildGroupSeqPlotType3(lastLook)
+        BuildPlotData(lastLook)
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,64 @@
+Namespace ZENDEZO
+Partial Public NotInheritable Class GSTwoPoissonsSM
+
+    ''' <summary>
+    ''' Sizes the crossing codes (StageBoundaries) and the subject rows (Subjects) that the crossing check and the
+    ''' plots read, one entry for each entry of _looks (look 0 to NumStages + 1). Runs before the report
+    ''' is written.
+    ''' </summary>
+    Private Sub CreateValues()
+        ReDim StageBoundaries(UBound(_looks))
+        ReDim Subjects(UBound(_looks))
+    End Sub
+
+    ''' <summary>
+    ''' Runs once every boundary and nominal level is in _looks: fills each look's conditional power
+    ''' for every delta and its prior power, which the report writes for each look.
+    ''' </summary>
+    Private Sub ComputeCriticalPowers()
+        GroupSequentialModule.ComputeConditionalPowers(_looks)
+    End Sub
+
+    Private Sub AdjZEminus()
+        ' Stand-in: the first commit holds no part of this section and nothing beside its caller says what it computes.
+        Throw New NotSupportedException("GSTwoPoissonsSM.AdjZEminus")
+    End Sub
+
+    ''' <summary>
+    ''' Writes the report: for each look from d to the last look that holds data (_looks(0).NumStagesData),
+    ''' the look's sections in the order of the class's parts, then the boundary crossings of that last
+    ''' look and its plots. e returns the row count the last section left.
+    ''' </summary>
+    Private Sub BuildPageLayout(ByVal d As Integer, ByRef e As Integer)
+        Dim lastLook As Integer = _looks(0).NumStagesData
+        Dim rowCount As Integer
+        For look As Integer = d To lastLook
+            WriteStageReport2(look, rowCount)
+            WriteBoundaryReport(look, rowCount)
+            WriteBoundaryReport2(look, rowCount)
+            WriteSummaryRows(look, rowCount)
+            WriteStepReport(look, rowCount)
+            ' The spending sections of the look's design: one for designs 1, 2, 4, 5, 7 and 8; three for
+            ' designs 3, 6 and 9 when StageMode is 0, else the first of them.
+            Select Case _looks(0).GSDesign
+                Case 1, 2, 4, 5, 7, 8
+                    AppendSpendingReport(0, look, rowCount)
+                Case 3, 6, 9
+                    AppendSpendingReport(1, look, rowCount)
+                    If StageMode = 0 Then
+                        AppendSpendingReport(2, look, rowCount)
+                        AppendSpendingReport(3, look, rowCount)
+                    End If
+            End Select
+            WritePeriodRows(look, rowCount)
+            WriteStageReport(look, rowCount)
+        Next look
+        e = rowCount
+        CheckBoundaries(lastLook)
+        BuildBoundaryPlot(lastLook)
+        PlotSampleSize(lastLook)
+        PlotInformation(lastLook)
+    End Sub
+
+End Class
+End Namespace
