@@ -31,7 +31,9 @@ Partial Public NotInheritable Class GSOneMeanT
     ''' <summary>
     ''' Writes the report: for each look from d to the last look that holds data (_looks(0).NumStagesData),
     ''' the look's sections in the order of the class's parts, then the boundary crossings of that last
-    ''' look and its plots. e returns the row count the last section left.
+    ''' look and the charts whose panel switch is on (information, time, stage, sample size, as
+    ''' GSTwoSurv's ConfigureDesign orders them), polling for cancel between charts. e returns the row
+    ''' count the last section left.
     ''' </summary>
     Private Sub BuildReport(ByVal d As Integer, ByRef e As Integer)
         Dim lastLook As Integer = _looks(0).NumStagesData
@@ -48,9 +50,18 @@ Partial Public NotInheritable Class GSOneMeanT
         Next look
         e = rowCount
         MarkBoundaryCrossings(lastLook)
-        FillEfficacyPlot(lastLook)
-        BuildSampleSizePlot(lastLook)
-        BuildInformationPlot(lastLook)
+        If Panels(166).V(0) <> 0 Then
+            BuildInformationPlot(lastLook)
+            ChartHelpers.PollForCancel()
+        End If
+        If Panels(109).V(0) <> 0 Then
+            FillEfficacyPlot(lastLook)
+            ChartHelpers.PollForCancel()
+        End If
+        If Panels(163).V(0) <> 0 Then
+            BuildSampleSizePlot(lastLook)
+            ChartHelpers.PollForCancel()
+        End If
     End Sub
 
 End Class

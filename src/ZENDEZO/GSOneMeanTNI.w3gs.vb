@@ -31,7 +31,9 @@ Partial Public NotInheritable Class GSOneMeanTNI
     ''' <summary>
     ''' Writes the report: for each look from d to the last look that holds data (_looks(0).NumStagesData),
     ''' the look's sections in the order of the class's parts, then the boundary crossings of that last
-    ''' look and its plots. e returns the row count the last section left.
+    ''' look and the charts whose panel switch is on (information, time, stage, sample size, as
+    ''' GSTwoSurv's ConfigureDesign orders them), polling for cancel between charts. e returns the row
+    ''' count the last section left.
     ''' </summary>
     Private Sub BuildReportSections(ByVal d As Integer, ByRef e As Integer)
         Dim lastLook As Integer = _looks(0).NumStagesData
@@ -60,9 +62,18 @@ Partial Public NotInheritable Class GSOneMeanTNI
         Next look
         e = rowCount
         CheckBoundaries(lastLook)
-        BuildFirstGsPlot(lastLook)
-        PlotSampleSizeChart(lastLook)
-        PlotInformationChart(lastLook)
+        If PanelObjects(166).V(0) <> 0 Then
+            PlotInformationChart(lastLook)
+            ChartHelpers.PollForCancel()
+        End If
+        If PanelObjects(109).V(0) <> 0 Then
+            BuildFirstGsPlot(lastLook)
+            ChartHelpers.PollForCancel()
+        End If
+        If PanelObjects(163).V(0) <> 0 Then
+            PlotSampleSizeChart(lastLook)
+            ChartHelpers.PollForCancel()
+        End If
     End Sub
 
 End Class

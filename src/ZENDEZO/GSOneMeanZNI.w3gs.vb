@@ -31,7 +31,9 @@ Partial Public NotInheritable Class GSOneMeanZNI
     ''' <summary>
     ''' Writes the report: for each look from d to the last look that holds data (Looks(0).NumStagesData),
     ''' the look's sections in the order of the class's parts, then the boundary crossings of that last
-    ''' look and its plots. e returns the row count the last section left.
+    ''' look and the charts whose panel switch is on (information, time, stage, sample size, as
+    ''' GSTwoSurv's ConfigureDesign orders them), polling for cancel between charts. e returns the row
+    ''' count the last section left.
     ''' </summary>
     Private Sub BuildReport(ByVal d As Integer, ByRef e As Integer)
         Dim lastLook As Integer = Looks(0).NumStagesData
@@ -48,8 +50,14 @@ Partial Public NotInheritable Class GSOneMeanZNI
         Next look
         e = rowCount
         CheckBoundaries(lastLook)
-        BuildZPlot(lastLook)
-        BuildInfoPlot(lastLook)
+        If _panelObjects(166).V(0) <> 0 Then
+            BuildInfoPlot(lastLook)
+            ChartHelpers.PollForCancel()
+        End If
+        If _panelObjects(163).V(0) <> 0 Then
+            BuildZPlot(lastLook)
+            ChartHelpers.PollForCancel()
+        End If
     End Sub
 
 End Class

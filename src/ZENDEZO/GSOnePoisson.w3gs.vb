@@ -31,7 +31,9 @@ Partial Public NotInheritable Class GSOnePoisson
     ''' <summary>
     ''' Writes the report: for each look from d to the last look that holds data (Looks(0).NumStagesData),
     ''' the look's sections in the order of the class's parts, then the boundary crossings of that last
-    ''' look and its plots. e returns the row count the last section left.
+    ''' look and the charts whose panel switch is on (information, time, stage, sample size, as
+    ''' GSTwoSurv's ConfigureDesign orders them), polling for cancel between charts. e returns the row
+    ''' count the last section left.
     ''' </summary>
     Private Sub RenderReport(ByVal d As Integer, ByRef e As Integer)
         Dim lastLook As Integer = Looks(0).NumStagesData
@@ -47,8 +49,14 @@ Partial Public NotInheritable Class GSOnePoisson
         Next look
         e = rowCount
         CheckBoundaries(lastLook)
-        PlotGroupSeqSampleSize(lastLook)
-        PlotGroupSeqInformation(lastLook)
+        If PanelObjects(166).V(0) <> 0 Then
+            PlotGroupSeqInformation(lastLook)
+            ChartHelpers.PollForCancel()
+        End If
+        If PanelObjects(163).V(0) <> 0 Then
+            PlotGroupSeqSampleSize(lastLook)
+            ChartHelpers.PollForCancel()
+        End If
     End Sub
 
 End Class

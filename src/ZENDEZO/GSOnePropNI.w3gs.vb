@@ -31,7 +31,9 @@ Partial Public NotInheritable Class GSOnePropNI
     ''' <summary>
     ''' Writes the report: for each look from d to the last look that holds data (_looks(0).NumStagesData),
     ''' the look's sections in the order of the class's parts, then the boundary crossings of that last
-    ''' look and its plots. e returns the row count the last section left.
+    ''' look and the charts whose panel switch is on (information, time, stage, sample size, as
+    ''' GSTwoSurv's ConfigureDesign orders them), polling for cancel between charts. e returns the row
+    ''' count the last section left.
     ''' </summary>
     Private Sub RenderPlotSections(ByVal d As Integer, ByRef e As Integer)
         Dim lastLook As Integer = _looks(0).NumStagesData
@@ -59,9 +61,18 @@ Partial Public NotInheritable Class GSOnePropNI
         Next look
         e = rowCount
         FlagBoundaryCrossings(lastLook)
-        BuildGroupSequentialPlotOne(lastLook)
-        BuildGroupSeqPlotType2(lastLook)
-        BuildGroupSeqPlotType3(lastLook)
+        If _panelObjects(166).V(0) <> 0 Then
+            BuildGroupSeqPlotType3(lastLook)
+            ChartHelpers.PollForCancel()
+        End If
+        If _panelObjects(109).V(0) <> 0 Then
+            BuildGroupSequentialPlotOne(lastLook)
+            ChartHelpers.PollForCancel()
+        End If
+        If _panelObjects(163).V(0) <> 0 Then
+            BuildGroupSeqPlotType2(lastLook)
+            ChartHelpers.PollForCancel()
+        End If
     End Sub
 
 End Class

@@ -31,7 +31,9 @@ Partial Public NotInheritable Class GSOnePropSM
     ''' <summary>
     ''' Writes the report: for each look from d to the last look that holds data (_looks(0).NumStagesData),
     ''' the look's sections in the order of the class's parts, then the boundary crossings of that last
-    ''' look and its plots. e returns the row count the last section left.
+    ''' look and the charts whose panel switch is on (information, time, stage, sample size, as
+    ''' GSTwoSurv's ConfigureDesign orders them), polling for cancel between charts. e returns the row
+    ''' count the last section left.
     ''' </summary>
     Private Sub BuildReport(ByVal d As Integer, ByRef e As Integer)
         Dim lastLook As Integer = _looks(0).NumStagesData
@@ -58,9 +60,18 @@ Partial Public NotInheritable Class GSOnePropSM
         Next look
         e = rowCount
         FlagBoundCrossings(lastLook)
-        BuildGroupSequentialPlot(lastLook)
-        PlotGsBoundariesType2(lastLook)
-        PlotGsBoundariesType3(lastLook)
+        If _panelObjects(166).V(0) <> 0 Then
+            PlotGsBoundariesType3(lastLook)
+            ChartHelpers.PollForCancel()
+        End If
+        If _panelObjects(109).V(0) <> 0 Then
+            BuildGroupSequentialPlot(lastLook)
+            ChartHelpers.PollForCancel()
+        End If
+        If _panelObjects(163).V(0) <> 0 Then
+            PlotGsBoundariesType2(lastLook)
+            ChartHelpers.PollForCancel()
+        End If
     End Sub
 
 End Class

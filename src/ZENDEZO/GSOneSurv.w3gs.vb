@@ -31,7 +31,9 @@ Partial Public NotInheritable Class GSOneSurv
     ''' <summary>
     ''' Writes the report: for each look from d to the last look that holds data (Looks(0).NumStagesData),
     ''' the look's sections in the order of the class's parts, then the boundary crossings of that last
-    ''' look and its plots. e returns the row count the last section left.
+    ''' look and the charts whose panel switch is on (information, time, stage, sample size, as
+    ''' GSTwoSurv's ConfigureDesign orders them), polling for cancel between charts. e returns the row
+    ''' count the last section left.
     ''' </summary>
     Private Sub WriteReport(ByVal d As Integer, ByRef e As Integer)
         Dim lastLook As Integer = Looks(0).NumStagesData
@@ -58,10 +60,22 @@ Partial Public NotInheritable Class GSOneSurv
         Next look
         e = rowCount
         MarkBoundaryCrossings(lastLook)
-        BuildGroupSequentialPlot1(lastLook)
-        BuildBoundaryPlot(lastLook)
-        BuildInformationPlot(lastLook)
-        BuildPlotData(lastLook)
+        If PanelObjects(166).V(0) <> 0 Then
+            BuildInformationPlot(lastLook)
+            ChartHelpers.PollForCancel()
+        End If
+        If PanelObjects(350).V(0) <> 0 Then
+            BuildPlotData(lastLook)
+            ChartHelpers.PollForCancel()
+        End If
+        If PanelObjects(109).V(0) <> 0 Then
+            BuildGroupSequentialPlot1(lastLook)
+            ChartHelpers.PollForCancel()
+        End If
+        If PanelObjects(163).V(0) <> 0 Then
+            BuildBoundaryPlot(lastLook)
+            ChartHelpers.PollForCancel()
+        End If
     End Sub
 
 End Class

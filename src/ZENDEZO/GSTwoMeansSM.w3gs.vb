@@ -31,7 +31,9 @@ Partial Public NotInheritable Class GSTwoMeansSM
     ''' <summary>
     ''' Writes the report: for each look from d to the last look that holds data (_looks(0).NumStagesData),
     ''' the look's sections in the order of the class's parts, then the boundary crossings of that last
-    ''' look and its plots. e returns the row count the last section left.
+    ''' look and the charts whose panel switch is on (information, time, stage, sample size, as
+    ''' GSTwoSurv's ConfigureDesign orders them), polling for cancel between charts. e returns the row
+    ''' count the last section left.
     ''' </summary>
     Private Sub BuildSections(ByVal d As Integer, ByRef e As Integer)
         Dim lastLook As Integer = _looks(0).NumStagesData
@@ -59,9 +61,18 @@ Partial Public NotInheritable Class GSTwoMeansSM
         Next look
         e = rowCount
         EvaluateBoundaries(lastLook)
-        ZPowFut(lastLook)
-        PrepareEfficacyPlot(lastLook)
-        PrepareInformationPlot(lastLook)
+        If _panelObjects(166).V(0) <> 0 Then
+            PrepareInformationPlot(lastLook)
+            ChartHelpers.PollForCancel()
+        End If
+        If _panelObjects(109).V(0) <> 0 Then
+            ZPowFut(lastLook)
+            ChartHelpers.PollForCancel()
+        End If
+        If _panelObjects(163).V(0) <> 0 Then
+            PrepareEfficacyPlot(lastLook)
+            ChartHelpers.PollForCancel()
+        End If
     End Sub
 
 End Class

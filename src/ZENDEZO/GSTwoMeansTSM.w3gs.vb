@@ -31,7 +31,9 @@ Partial Public NotInheritable Class GSTwoMeansTSM
     ''' <summary>
     ''' Writes the report: for each look from d to the last look that holds data (_looks(0).NumStagesData),
     ''' the look's sections in the order of the class's parts, then the boundary crossings of that last
-    ''' look and its plots. e returns the row count the last section left.
+    ''' look and the charts whose panel switch is on (information, time, stage, sample size, as
+    ''' GSTwoSurv's ConfigureDesign orders them), polling for cancel between charts. e returns the row
+    ''' count the last section left.
     ''' </summary>
     Private Sub BuildReport(ByVal d As Integer, ByRef e As Integer)
         Dim lastLook As Integer = _looks(0).NumStagesData
@@ -60,8 +62,14 @@ Partial Public NotInheritable Class GSTwoMeansTSM
         Next look
         e = rowCount
         MarkCrossedLooks(lastLook)
-        PlotSecondaryBoundaries(lastLook)
-        BuildGroupSeqPlot(lastLook)
+        If PanelObjects(166).V(0) <> 0 Then
+            BuildGroupSeqPlot(lastLook)
+            ChartHelpers.PollForCancel()
+        End If
+        If PanelObjects(163).V(0) <> 0 Then
+            PlotSecondaryBoundaries(lastLook)
+            ChartHelpers.PollForCancel()
+        End If
     End Sub
 
 End Class

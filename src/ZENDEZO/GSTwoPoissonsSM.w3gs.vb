@@ -27,7 +27,9 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
     ''' <summary>
     ''' Writes the report: for each look from d to the last look that holds data (_looks(0).NumStagesData),
     ''' the look's sections in the order of the class's parts, then the boundary crossings of that last
-    ''' look and its plots. e returns the row count the last section left.
+    ''' look and the charts whose panel switch is on (information, time, stage, sample size, as
+    ''' GSTwoSurv's ConfigureDesign orders them), polling for cancel between charts. e returns the row
+    ''' count the last section left.
     ''' </summary>
     Private Sub BuildPageLayout(ByVal d As Integer, ByRef e As Integer)
         Dim lastLook As Integer = _looks(0).NumStagesData
@@ -55,9 +57,18 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
         Next look
         e = rowCount
         CheckBoundaries(lastLook)
-        BuildBoundaryPlot(lastLook)
-        PlotSampleSize(lastLook)
-        PlotInformation(lastLook)
+        If PanelObjects(166).V(0) <> 0 Then
+            PlotInformation(lastLook)
+            ChartHelpers.PollForCancel()
+        End If
+        If PanelObjects(109).V(0) <> 0 Then
+            BuildBoundaryPlot(lastLook)
+            ChartHelpers.PollForCancel()
+        End If
+        If PanelObjects(163).V(0) <> 0 Then
+            PlotSampleSize(lastLook)
+            ChartHelpers.PollForCancel()
+        End If
     End Sub
 
 End Class

@@ -2,13 +2,12 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class GSTwoSurv
 
     ''' <summary>
-    ''' Sizes the crossing codes (ZTypes) and the subject rows (Subjects) that the crossing check and the
-    ''' plots read, one entry for each entry of _looks (look 0 to NumStages + 1). Runs before the report
-    ''' is written.
+    ''' Sizes the crossing codes (ZTypes) that the crossing check and the plots read, one entry for each
+    ''' entry of _looks (look 0 to NumStages + 1). Runs before the report is written; ConfigureDesign
+    ''' sizes Subjects itself.
     ''' </summary>
     Private Sub InitializeReport()
         ReDim ZTypes(UBound(_looks))
-        ReDim Subjects(UBound(_looks))
     End Sub
 
     ''' <summary>
@@ -31,7 +30,9 @@ Partial Public NotInheritable Class GSTwoSurv
     ''' <summary>
     ''' Writes the report: for each look from d to the last look that holds data (_looks(0).NumStagesData),
     ''' the look's sections in the order of the class's parts, then the boundary crossings of that last
-    ''' look and its plots. e returns the row count the last section left.
+    ''' look and the charts whose panel switch is on (information, time, stage, sample size, as
+    ''' GSTwoSurv's ConfigureDesign orders them), polling for cancel between charts. e returns the row
+    ''' count the last section left.
     ''' </summary>
     Private Sub RenderReport(ByVal d As Integer, ByRef e As Integer)
         Dim lastLook As Integer = _looks(0).NumStagesData
