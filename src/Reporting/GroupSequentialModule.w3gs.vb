@@ -5,14 +5,20 @@ Partial Module GroupSequentialModule
     ''' Fills the conditional power of every delta (CPwr(1) to CPwr(NumDels)) and the prior power
     ''' (PPwr) of looks 0 to looks(0).NumStagesData, the looks that hold data, once the final
     ''' boundaries are in the looks. The conditional power of a delta at look k is the chance that
-    ''' the final statistic crosses the look's last upper boundary (BE.HiBndZ) or falls below its
-    ''' last lower boundary (BE.LoBndZ), given the look's Z and information fraction t =
-    ''' InfoPropsAct(k), when the delta's drift (its expected final Z) holds: the final Z is normal
-    ''' with mean Z sqrt(t) + drift (1 - t) and variance 1 - t. Look 0 holds no data (t = 0), so its
-    ''' conditional power is the power of the final test; PPwr of every look is that power for the
-    ''' first (design) delta. A boundary that a look does not hold counts as 10 (upper) or -10
-    ''' (lower), which no statistic crosses. A look whose Z is missing (-1.7E+308) or whose
-    ''' information is complete (t = 1) counts 1 when its Z lies beyond a boundary, else 0.
+    ''' the final statistic lies beyond the look's last efficacy boundary, given the look's Z and
+    ''' information fraction t = InfoPropsAct(k), when the delta holds. The efficacy boundary is
+    ''' BE.HiBndZ when BE.TestDirection is 1, else BE.LoBndZ; the two-sided and harm designs (2, 3, 5,
+    ''' 6, 8 and 9) add the other side from BH (BH.LoBndZ, BH.HiBndZ), as the classes store them.
+    ''' Z is a difference over its standard error and information is one over the squared error, so
+    ''' the delta's expected final Z (drift) is the delta as look 0 lists it times the square root of
+    ''' the look's maximum information InfoMaxVal(NumStages) (the delta's own Drift where the look
+    ''' holds no maximum information). The final Z is then normal with mean
+    ''' Z sqrt(t) + drift (1 - t) and variance 1 - t: Z 1.5 at t 0.5 with drift 2.8 and a final bound
+    ''' of 1.96 gives a mean of 2.46 and a conditional power of 0.76. Look 0 holds no data (t = 0), so
+    ''' its conditional power is the power of the final test, and PPwr of every look is that power
+    ''' for the first (design) delta. A side a design or look does not hold counts as 10 (upper) or
+    ''' -10 (lower), which no statistic crosses. At complete information (t = 1) the power is 1 when Z
+    ''' lies beyond a boundary, else 0; a missing Z (-1.7E+308) gives 0.
     ''' </summary>
     Friend Sub ComputeConditionalPowers(ByVal looks() As LookType)
         Dim numStages As Integer = looks(0).NumStages
@@ -23,10 +29,21 @@ Partial Module GroupSequentialModule
 
         For look As Integer = 0 To lastLook
             ReDim looks(look).CPwr(numDels)
-            Dim hi As Double = finalBound(looks(look).BE.HiBndZ, 10)
-            Dim lo As Double = finalBound(looks(look).BE.LoBndZ, -10)
+            ' The efficacy side follows BE.TestDirection as the boundaries were stored (1 upper, 0
+            ' lower); designs 2, 3, 5, 6, 8 and 9 also hold the other side in BH, designs 1, 4 and 7
+            ' hold none.
+            Dim hasOtherSide As Boolean = (looks(0).GSDesign Mod 3 <> 1)
+            Dim hi, lo As Double
+            If looks(look).BE.TestDirection = 1 Then
+                hi = finalBound(looks(look).BE.HiBndZ, 10)
+                lo = If(hasOtherSide, finalBound(looks(look).BH.LoBndZ, -10), -10)
+            Else
+                lo = finalBound(looks(look).BE.LoBndZ, -10)
+                hi = If(hasOtherSide, finalBound(looks(look).BH.HiBndZ, 10), 10)
+            End If
             Dim t As Double = 0
             Dim z As Double = 0
+            Dim maxInfo As Double = finalBound(looks(look).InfoMaxVal, 0)
             If look > 0 Then
                 If looks(look).InfoPropsAct IsNot Nothing AndAlso look <= UBound(looks(look).InfoPropsAct) Then
                     t = looks(look).InfoPropsAct(look)
@@ -35,7 +52,11 @@ Partial Module GroupSequentialModule
             End If
             For i As Integer = 1 To numDels
                 Dim drift As Double = 0
-                If looks(look).Del IsNot Nothing AndAlso i <= UBound(looks(look).Del) Then
+                If maxInfo > 0 Then
+                    If looks(0).Del IsNot Nothing AndAlso i <= UBound(looks(0).Del) Then
+                        drift = looks(0).Del(i).Delta * Math.Sqrt(maxInfo)
+                    End If
+                ElseIf looks(look).Del IsNot Nothing AndAlso i <= UBound(looks(look).Del) Then
                     drift = looks(look).Del(i).Drift
                 End If
                 If z = -1.7E+308 Then
