@@ -45,6 +45,7 @@ Partial Public NotInheritable Class GSOnePoisson
             WriteMeanRows(look, rowCount)
             WriteRow(look, rowCount)
             ComputeBoundaries(look, rowCount)
+            WritePeriod(look, rowCount)
             WriteStage(look, rowCount)
         Next look
         e = rowCount

@@ -39,6 +39,7 @@ Partial Public NotInheritable Class GSOnePropSM
         Dim lastLook As Integer = _looks(0).NumStagesData
         Dim rowCount As Integer
         For look As Integer = d To lastLook
+            WriteStageReport(look, rowCount)
             WriteBoundaryTable(look, rowCount)
             WriteBoundaryReport(look, rowCount)
             WriteSummaryRows(look, rowCount)
