@@ -3,12 +3,17 @@ Partial Public NotInheritable Class GSOneMeanZSM
 
     ''' <summary>
     ''' Sizes the crossing codes (BoundaryCrossings) and the subject rows (SubjectTypes) that the crossing check and the
-    ''' plots read, one entry for each entry of Looks (look 0 to NumStages + 1). Runs before the report
-    ''' is written.
+    ''' plots read, one entry for each entry of Looks (look 0 to NumStages + 1), each subject row
+    ''' numbered by its look. Runs before the report is written.
     ''' </summary>
     Private Sub InitializeReportSections()
         ReDim BoundaryCrossings(UBound(Looks))
         ReDim SubjectTypes(UBound(Looks))
+        ' Each look's point is labelled by its row, the look number, as GSTwoSurv numbers its rows.
+        For look As Integer = 1 To UBound(SubjectTypes)
+            SubjectTypes(look).Row = look
+            SubjectTypes(look).SubjectNo = look
+        Next look
     End Sub
 
     ''' <summary>

@@ -3,12 +3,17 @@ Partial Public NotInheritable Class GSOnePoissonNI
 
     ''' <summary>
     ''' Sizes the crossing codes (_crossingFlags) and the subject rows (_subjects) that the crossing check and the
-    ''' plots read, one entry for each entry of _looks (look 0 to NumStages + 1). Runs before the report
-    ''' is written.
+    ''' plots read, one entry for each entry of _looks (look 0 to NumStages + 1), each subject row
+    ''' numbered by its look. Runs before the report is written.
     ''' </summary>
     Private Sub InitializeNiParameters_Poisson()
         ReDim _crossingFlags(UBound(_looks))
         ReDim _subjects(UBound(_looks))
+        ' Each look's point is labelled by its row, the look number, as GSTwoSurv numbers its rows.
+        For look As Integer = 1 To UBound(_subjects)
+            _subjects(look).Row = look
+            _subjects(look).SubjectNo = look
+        Next look
     End Sub
 
     ''' <summary>
