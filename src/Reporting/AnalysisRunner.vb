@@ -46,7 +46,7 @@ Namespace Reporting
             ' Model and Sol get indices 0 to NumSections, six entries each.
             ReDim State.SectionList(1)
             State.NumSections = 5
-            ReDim State.Model(State.NumSections)
+            ReDim State.Models(State.NumSections)
             ReDim State.Sol(State.NumSections)
 
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor

@@ -73,7 +73,7 @@ Partial Friend NotInheritable Class ErrorBarPlotBuilder
 			PlotData.SPL.GroupName(i) = Sections2(0).SDS_F(2).FClevels(i).LevelInfo.Label
 			PlotData.SPL.Grp1Name(i) = PlotData.SPL.GroupName(i)
 		Next i
-		PlotData.SPL.Labels.LabelT = PlotData.SPL.Labels.LabelY & LF2$ & PlotData.SPL.Labels.LabelX
+		PlotData.SPL.Labels.LabelT = PlotData.SPL.Labels.LabelY & StringTable.ReadString(566694) & PlotData.SPL.Labels.LabelX
 		PlotData.SPL.Labels.YVar = PlotData.SPL.Labels.LabelY
 		PlotData.SPL.Labels.XVar = PlotData.SPL.Labels.LabelX
 		PlotData.SPL.OutMsg = ""

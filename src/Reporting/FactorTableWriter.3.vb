@@ -44,7 +44,7 @@ Partial Friend NotInheritable Class FactorTableWriter
 				cellC = 0
 				cellD = 0
 				.ConfidenceLevel = settings.Fraction
-				.Summary.Span = settings.Span
+				.Summary.Alpha = settings.Span
 				' Marginals and risks come from the raw counts, before any correction.
 				.RowTotal1 = .CellA + .CellB
 				.RowTotal0 = .CellC + .CellD

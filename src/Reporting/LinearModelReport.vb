@@ -123,7 +123,7 @@ Partial Friend NotInheritable Class LinearModelReport
         End If
 
         ' Negative section codes (-3, -5, -6) are distinct from the step numbers 0 to 60.
-        WriteSection(-3, state, report, rulers, sectionNames, frm)
+        ReportBuilder2.BuildReportSection(-3, state, report, rulers, sectionNames, frm)
         AutoReportModule.ResetDocumentState(report)
 
 
@@ -135,20 +135,20 @@ Partial Friend NotInheritable Class LinearModelReport
             stepText = StringTable.ReadString(1233465) + CStr(k)
             StyleMapper.AppendLine(frm.RichTextBox_Notes, stepText)
 
-            WriteSection(k, state, report, rulers, sectionNames, frm)
+            ReportBuilder2.BuildReportSection(k, state, report, rulers, sectionNames, frm)
 
 
             ' The stop flag is honoured only from step 5, so at least six steps (0 to 5) are
             ' always written.
             If state.StopFlag = 1 And k >= 5 Then
-                WriteSection(-5, state, report, rulers, sectionNames, frm)
+                ReportBuilder2.BuildReportSection(-5, state, report, rulers, sectionNames, frm)
                 Exit For
             End If
 
 
             ' This likelihood value ends the search only from step 4 on.
             If state.Pools(0).Likelihood = -1.0E+20 And k >= 4 Then
-                WriteSection(-6, state, report, rulers, sectionNames, frm)
+                ReportBuilder2.BuildReportSection(-6, state, report, rulers, sectionNames, frm)
                 Exit For
             End If
         Next k

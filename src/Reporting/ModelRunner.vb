@@ -24,7 +24,7 @@ Namespace Reporting
             ' to NumSections, six entries each.
             ReDim state.SectionList(1)
             state.NumSections = 5
-            ReDim state.Model(state.NumSections)
+            ReDim state.Models(state.NumSections)
             ReDim state.Sol(state.NumSections)
 
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -76,7 +76,7 @@ Namespace Reporting
 
             ' Section -3 is written before the document state is reset and the numbered sections
             ' begin.
-            ModelConfigLoader.WriteReportSection(-3, state, header, rulers, procStrings, panelForm)
+            ReportBuilder2.BuildReportSection(-3, state, header, rulers, procStrings, panelForm)
             AutoReportModule.ResetDocumentState(header)
             ' Writes numbered sections 0 to 60 unless stopped early. If the likelihood equals
             ' -1.0E+20, this happens after section 4: sections 0 to 4 are written, then section
@@ -87,13 +87,13 @@ Namespace Reporting
                 With panelForm
                     StyleMapper.AppendLine(.RichTextBox_Notes, stepText)
                 End With
-                ModelConfigLoader.WriteReportSection(reportStep, state, header, rulers, procStrings, panelForm)
+                ReportBuilder2.BuildReportSection(reportStep, state, header, rulers, procStrings, panelForm)
                 If state.NumIters = 1 And reportStep >= 5 Then
-                    ModelConfigLoader.WriteReportSection(-5, state, header, rulers, procStrings, panelForm)
+                    ReportBuilder2.BuildReportSection(-5, state, header, rulers, procStrings, panelForm)
                     Exit For
                 End If
                 If state.Likelihood(0).Likelihood = -1.0E+20 And reportStep >= 4 Then
-                    ModelConfigLoader.WriteReportSection(-6, state, header, rulers, procStrings, panelForm)
+                    ReportBuilder2.BuildReportSection(-6, state, header, rulers, procStrings, panelForm)
                     Exit For
                 End If
             Next reportStep

@@ -340,7 +340,7 @@ Module RegressionEntry
                     If Len(.FormError) > 0 Then GoTo L2
                     RegressionCalculations.ComputeCorrelations(model, panel)
                     If Len(.FormError) > 0 Then GoTo L2
-                    RegressionReport4.ValidateModelSpec(model, panel)
+                    RegressionReport4.CheckModelRank(model, panel)
                     If .ErrorSpec = 0 Then
                         ' With fewer observations than NAX1, only a message is shown and no
                         ' coefficients are solved for this response.

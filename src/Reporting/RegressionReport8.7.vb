@@ -1,7 +1,7 @@
 Namespace Reporting
 Partial Friend NotInheritable Class RegressionReport8
 
-  Private Sub BuildModelLabels(ByRef TmpMR As PlotStructures.MRType, ByRef TmpPl() As Reporting2.PanelObjType)
+  Friend Shared Sub BuildModelLabels(ByRef TmpMR As PlotStructures.MRType, ByRef TmpPl() As Reporting2.PanelObjType)
     '===============================================================================
     '=                      BuildModelLabels Subroutine                            =
     '===============================================================================

@@ -289,7 +289,7 @@ Namespace Reporting
 
                     ChartHelpers.PollForCancel()
 
-                    Call ComputeBreaks()
+                    Call StatisticsCalculator.ComputeBreaks(BreakParameters(1), Factors, ResultGrid, Spacing, GridValues, IndexList, Panel2)
                     ' A non-empty Label after ComputeBreaks aborts the run with a fatal message.
                     If Label <> "" Then GoTo L2
 
