@@ -4,10 +4,10 @@ Partial Public NotInheritable Class Prop2Inference2014
 #Region " Private Procedures ApplyInference"
     Private Sub ApplyInference()
         With _choiceFlags
-            .X11 = .Inputs.X11
-            .X12 = .Inputs.X12
-            .X21 = .Inputs.X21
-            .X22 = .Inputs.X22
+            .X11 = .Inputs.Group1Count
+            .X12 = .Inputs.Group2Count
+            .X21 = .Inputs.Group1Rest
+            .X22 = .Inputs.Group2Rest
             ' TotN picks the zero-cell adjustment: 1 replaces only zero cells with U, 2 adds U to
             ' every cell, and any other value keeps the counts as entered.
             Select Case .TotN

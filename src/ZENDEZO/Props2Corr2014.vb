@@ -14,7 +14,7 @@ Partial Public NotInheritable Class Props2corr2014
     Private _captionText As String
     Private _header As HeType
     Private _crossTab As CrossTab22Type
-    Private _detailItem As ResultSet
+    Private _detailItem As ResultHolder.ResultSet
     ''' <summary>
     ''' Bound 0 still creates one element, so this array starts with length 1, not 0.
     ''' </summary>
