@@ -1,9 +1,12 @@
 Namespace Reporting
 Partial Friend NotInheritable Class ChartReport
 
+    ''' <summary>
+    ''' The report's rulers, 0 to 10 (the size the run gives them), in AutoReportModule.PlainRulers'
+    ''' plain form, set after the document is reset and before the first table.
+    ''' </summary>
     Private Sub InitializePresets()
-        ' Stand-in: the first commit holds no part of this step and nothing beside its callers says what it writes or computes.
-        Throw New NotSupportedException("ChartReport.InitializePresets")
+        Rulers = AutoReportModule.PlainRulers(10)
     End Sub
 
 End Class

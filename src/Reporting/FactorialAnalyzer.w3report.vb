@@ -1,9 +1,12 @@
 Namespace Reporting
 Partial Friend NotInheritable Class FactorialAnalyzer
 
+    ''' <summary>
+    ''' The report's rulers, 0 to 8, in AutoReportModule.PlainRulers' plain form (the report's own
+    ''' tab layouts are not in the files).
+    ''' </summary>
     Private Sub LoadRulerData()
-        ' Stand-in: the first commit holds no part of this step and nothing beside its callers says what it writes or computes.
-        Throw New NotSupportedException("FactorialAnalyzer.LoadRulerData")
+        Rulers = AutoReportModule.PlainRulers(8)
     End Sub
 
     Private Sub BuildResultsTable()

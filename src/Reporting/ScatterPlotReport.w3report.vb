@@ -1,9 +1,12 @@
 Namespace Reporting
 Partial Friend NotInheritable Class ScatterPlotReport
 
+    ''' <summary>
+    ''' The report's rulers, 0 to 9, in AutoReportModule.PlainRulers' plain form, set after the
+    ''' document is reset and before the first table.
+    ''' </summary>
     Private Sub InitializeOutput()
-        ' Stand-in: the first commit holds no part of this step and nothing beside its callers says what it writes or computes.
-        Throw New NotSupportedException("ScatterPlotReport.InitializeOutput")
+        Rulers = AutoReportModule.PlainRulers(9)
     End Sub
 
     Private Sub PlotScatterSeries(ByVal xIndex As Integer, ByVal plotType As Integer, ByVal panelIndex As Integer, ByVal editPanelIndex As Integer, ByVal plotOption As Integer)
