@@ -65,7 +65,7 @@ Friend NotInheritable Partial Class ControlChartReport
 		'***************************************************************************
 		MultiGroupAnalysis.ComputeMeanInterval(_meanStats)
 		'***************************************************************************
-		Plots.NormalScoreTests(_meanStats, _limitInfo, _
+		Plots.ComputeMeanTest(_meanStats, _limitInfo, _
 		 _moveCount, _meanShift, _sqrtValue, _varianceValue)
 		'***************************************************************************
 		CriticalValueTable.ComputeMomentTests(_meanStats.N, _momentArray, _momentsArray, _normTestC)
