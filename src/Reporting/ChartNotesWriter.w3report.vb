@@ -1,9 +1,12 @@
 Namespace Reporting
 Partial Friend NotInheritable Class ChartNotesWriter
 
+    ''' <summary>
+    ''' The report's rulers, 0 to 15, in AutoReportModule.PlainRulers' plain form, set once after the
+    ''' document is reset and before the header and the first pass.
+    ''' </summary>
     Private Sub PrepareReportLayout()
-        ' Stand-in: the first commit holds no part of this step and nothing beside its callers says what it writes or computes.
-        Throw New NotSupportedException("ChartNotesWriter.PrepareReportLayout")
+        _rulers = AutoReportModule.PlainRulers(15)
     End Sub
 
     Private Sub WriteStageNotes()
