@@ -113,8 +113,9 @@ Partial Module AutoReportModule
         WriteReportLines(Data.Subheadings4, Data.NumSubheadings4, Data.Subheading4ColumnJustification, Data.DefaultSubheading4ColumnJustification, Data.Subheading4ColumnSpacingMultFactor, w)
         If Trim(Data.TableSubTitle) <> "" Then WriteReportLines(New Object() {Nothing, Data.TableSubTitle}, 1, Nothing, MatrixPrintHelpers.Defaults.Left, 0.25F, w)
 
-        Dim numTitleRows As Integer = If(Data.ColumnTitles Is Nothing, 0, Math.Min(Data.NumColumnTitleRows, Data.ColumnTitles.GetUpperBound(0)))
-        Dim numRows As Integer = If(Data.TableData Is Nothing, 0, Math.Min(Data.NumRows, Data.TableData.GetUpperBound(0)))
+        ' The overloads that take whole arrays set no counts: a count left at 0 means the whole array.
+        Dim numTitleRows As Integer = If(Data.ColumnTitles Is Nothing, 0, If(Data.NumColumnTitleRows = 0, Data.ColumnTitles.GetUpperBound(0), Math.Min(Data.NumColumnTitleRows, Data.ColumnTitles.GetUpperBound(0))))
+        Dim numRows As Integer = If(Data.TableData Is Nothing, 0, If(Data.NumRows = 0, Data.TableData.GetUpperBound(0), Math.Min(Data.NumRows, Data.TableData.GetUpperBound(0))))
         Dim numCols As Integer = Data.NumColumns
         If Data.TableData IsNot Nothing Then numCols = Math.Max(numCols, Data.TableData.GetUpperBound(1))
         If Data.ColumnTitles IsNot Nothing Then numCols = Math.Max(numCols, Data.ColumnTitles.GetUpperBound(1))
