@@ -128,7 +128,7 @@ Partial Friend NotInheritable Class GridSolver
             .ZVar = String21
             .LoadVariableInfo(_variables(Int78).VarNo, _variables(Int79).VarNo, _variables(Int85).VarNo)
         End With
-        ContourRenderer.ShowContourPlot(ContourSubType1, Int75, DoubleArray27, DoubleArray28, DoubleArray29, LabelSubstitutes1, Int108, StringArray9, Int112, Int111, _panelObjects, _panel)
+        ContourRenderer.CreateContourPlot(ContourSubType1, Int75, DoubleArray27, DoubleArray28, DoubleArray29, LabelSubstitutes1, Int108, StringArray9, Int112, Int111, _panelObjects, _panel)
 
 
     End Sub

@@ -62,7 +62,7 @@ Namespace Reporting
 
                         If Trim$(e.XRefValsLine.Txt) <> "" Then
 
-                            SeriesModule.ResolveValueSpec(e.XRefValsLine.Txt, UNDEFINED, -1.7E+308, 1.7E+308, x, xr, p)
+                            SeriesModule.ResolveValueSpec(e.XRefValsLine.Txt, StringTable.ReadString(533686), -1.7E+308, 1.7E+308, x, xr, p)
                             ' Trims xr to the parsed count. Values are read from index 1, and
                             ' element 0 is unused.
                             ReDim Preserve xr(x)
@@ -150,7 +150,7 @@ Namespace Reporting
 
                         If Trim$(e.YRefValsLine.Txt) <> "" Then
 
-                            SeriesModule.ResolveValueSpec(e.YRefValsLine.Txt, UNDEFINED, -1.7E+308, 1.7E+308, x, xr, q)
+                            SeriesModule.ResolveValueSpec(e.YRefValsLine.Txt, StringTable.ReadString(533686), -1.7E+308, 1.7E+308, x, xr, q)
                             ReDim Preserve xr(x)
 
                             For aa = 1 To x
