@@ -2,12 +2,12 @@ Namespace Reporting
 Partial Friend NotInheritable Class ModelFitter2
 
     ''' <summary>
-    ''' The report step between the estimates (WriteReport) and the observation report: the
-    ''' parameter table, which nothing else in this class calls and which writes itself only at
-    ''' verbose level 1.
+    ''' The report step between the estimates and analysis of variance (WriteReport) and the
+    ''' observation report (WriteObservationReport).
     ''' </summary>
     Private Sub BuildPageLayout()
-        WriteParameterTable()
+        ' Stand-in: the first commit holds no part of this report step and nothing beside its caller says what it writes.
+        Throw New NotSupportedException("ModelFitter2.BuildPageLayout")
     End Sub
 
 End Class
