@@ -38,7 +38,7 @@ Partial Friend NotInheritable Class CoxAnalysis
         ' Errors raised from here on jump to PED; the setup above this line is not trapped.
         On Error GoTo PED
 
-        InitializeReportTexts()
+        InitializeReportTexts(WhichTest)
 
         '---------------------------------------------------------------
         'SET THE ANALYSIS AND DISPLAY OPTIONS
