@@ -2,12 +2,13 @@ Namespace Reporting
 Partial Friend NotInheritable Class GridSolver
 
     ''' <summary>
-    ''' The step LoadRecords ends with, once the variables, their labels and the row range are
-    ''' read and the report document is reset.
+    ''' The step LoadRecords ends with, right after the report document is reset, where the other
+    ''' procedures set up their report rulers: the tables' rulers RulerArray1, 0 to 13 as it is
+    ''' sized, which the table writers and the plot sections read and nothing else fills, in
+    ''' AutoReportModule.PlainRulers' plain form.
     ''' </summary>
     Private Sub InitializeTableData()
-        ' Stand-in: the first commit holds no part of this step and nothing beside its caller says what it prepares.
-        Throw New NotSupportedException("GridSolver.InitializeTableData")
+        RulerArray1 = AutoReportModule.PlainRulers(13)
     End Sub
 
     ''' <summary>
