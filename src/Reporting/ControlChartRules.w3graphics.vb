@@ -22,6 +22,7 @@ Partial Module ControlChartRules
     Public Sub EvaluateRules(ByVal segment As Integer, ByVal point As Integer, ByVal column As Integer, ByRef parms As ChartParameterTypes.QCXbarParmsType,
                              ByVal means(,) As Double, ByVal sigmas(,) As Double, ByVal centers(,) As Double, ByVal altCenters(,) As Double,
                              ByRef points() As ChartParameterTypes.Xbartype, ByRef hits() As Integer, ByVal panel As ZENDEZO.PanelFrm)
+        SmoothPoint(segment, point, parms, points)
         With parms
             TestRunRules(segment, point, .ChartType <> 1, .RangeChart, .XCenter, .XSigma, .rcenter, .rsigma, .PrimaryFlag, .PrimaryMult, .UseRuns, .RunsTests, points, hits)
         End With

@@ -2,23 +2,18 @@ Namespace Reporting
 Partial Module ControlChartRules
 
     ''' <summary>
-    ''' The run tests of point pointIndex of a control chart segment (column): flags(1..7) are set
-    ''' to 1 for each test the point completes, counted over the points of the same segment up to
-    ''' it that have data. The chart is the means chart when parameters.ChartType is 1 (center
-    ''' XCenter, sigma XSigma), else the range chart (Range when RangeChart is set, else SD; center
-    ''' rcenter, sigma rsigma). The tests: 1 a point beyond PrimaryMult sigmas (3 when unset);
-    ''' 2 nine points in a row on one side of the center; 3 six points in a row steadily rising or
-    ''' falling; 4 fourteen points in a row alternating up and down; 5 two of three points beyond
-    ''' two sigmas on one side; 6 four of five points beyond one sigma on one side; 7 fifteen points
-    ''' in a row within one sigma. Before the tests the point's EWMA and moving average are taken
-    ''' (UpdateSmoothedPoint). The callers' chart tables and form are not needed.
+    ''' Takes the EWMA and moving average of point pointIndex of a control chart segment
+    ''' (UpdateSmoothedPoint) from the points of the same segment up to it that have data, before
+    ''' EvaluateRules tests the run rules there. The chart is the means chart when
+    ''' parameters.ChartType is 1 (center XCenter, sigma XSigma), else the range chart (Range when
+    ''' RangeChart is set, else SD; center rcenter, sigma rsigma); the limits are PrimaryMult sigmas
+    ''' (3 when unset).
     ''' </summary>
-    Public Sub EvaluateSignals(ByVal column As Integer, ByVal pointIndex As Integer, ByVal chartKind As Integer, ByRef parameters As ChartParameterTypes.QCXbarParmsType, ByVal centerTable As Object, ByVal bandTable As Object, ByVal centerValues As Object, ByVal otherTable As Object, ByRef points() As ChartParameterTypes.Xbartype, ByRef flags() As Integer, ByVal panel As Object)
+    Private Sub SmoothPoint(ByVal column As Integer, ByVal pointIndex As Integer, ByRef parameters As ChartParameterTypes.QCXbarParmsType, ByRef points() As ChartParameterTypes.Xbartype)
         Dim values As New List(Of Double)
         Dim center, sigma, value, mult As Double
         Dim k As Integer
 
-        ReDim flags(7)
         If points Is Nothing OrElse pointIndex < 1 OrElse pointIndex > UBound(points) Then Exit Sub
         If parameters.ChartType = 1 Then
             If parameters.XCenter Is Nothing OrElse parameters.XSigma Is Nothing OrElse column > UBound(parameters.XCenter) OrElse column > UBound(parameters.XSigma) Then Exit Sub
@@ -53,31 +48,6 @@ Partial Module ControlChartRules
         Next k
         If values.Count = 0 Then Exit Sub
         UpdateSmoothedPoint(column, pointIndex, parameters, points, values, center, sigma, mult)
-
-        Dim n As Integer = values.Count
-        Dim x As Double = values(n - 1)
-        If sigma > 0 AndAlso Math.Abs(x - center) > mult * sigma Then flags(1) = 1
-        If RunHolds(values, 9, Function(v) v > center) OrElse RunHolds(values, 9, Function(v) v < center) Then flags(2) = 1
-        If n >= 6 Then
-            Dim rising As Boolean = True, falling As Boolean = True
-            For k = n - 5 To n - 1
-                If Not values(k) > values(k - 1) Then rising = False
-                If Not values(k) < values(k - 1) Then falling = False
-            Next k
-            If rising Or falling Then flags(3) = 1
-        End If
-        If n >= 14 Then
-            Dim alternating As Boolean = True
-            For k = n - 12 To n - 1
-                If Math.Sign(values(k) - values(k - 1)) * Math.Sign(values(k - 1) - values(k - 2)) >= 0 Then alternating = False
-            Next k
-            If alternating Then flags(4) = 1
-        End If
-        If sigma > 0 Then
-            If CountBeyond(values, 3, center + 2 * sigma, True) >= 2 OrElse CountBeyond(values, 3, center - 2 * sigma, False) >= 2 Then flags(5) = 1
-            If CountBeyond(values, 5, center + sigma, True) >= 4 OrElse CountBeyond(values, 5, center - sigma, False) >= 4 Then flags(6) = 1
-            If RunHolds(values, 15, Function(v) Math.Abs(v - center) < sigma) Then flags(7) = 1
-        End If
     End Sub
 
     ''' <summary>
@@ -152,24 +122,6 @@ Partial Module ControlChartRules
         low = Math.Min(low, Math.Min(value, limits.Lower))
         high = Math.Max(high, Math.Max(value, limits.Upper))
     End Sub
-
-    ''' <summary>True when the last length values all satisfy test (and there are that many).</summary>
-    Private Function RunHolds(ByVal values As List(Of Double), ByVal length As Integer, ByVal test As Func(Of Double, Boolean)) As Boolean
-        If values.Count < length Then Return False
-        For k As Integer = values.Count - length To values.Count - 1
-            If Not test(values(k)) Then Return False
-        Next k
-        Return True
-    End Function
-
-    ''' <summary>How many of the last window values lie above (or, with above False, below) limit.</summary>
-    Private Function CountBeyond(ByVal values As List(Of Double), ByVal window As Integer, ByVal limit As Double, ByVal above As Boolean) As Integer
-        Dim count As Integer = 0
-        For k As Integer = Math.Max(0, values.Count - window) To values.Count - 1
-            If (above AndAlso values(k) > limit) OrElse (Not above AndAlso values(k) < limit) Then count += 1
-        Next k
-        Return count
-    End Function
 
 End Module
 End Namespace

@@ -179,7 +179,7 @@ Namespace Reporting
                     ' Segments are matched by absolute value, so a point with a negative segment
                     ' number still belongs to this column.
                     If _chartColumn = Math.Abs(_subgroupResults(_pointIndex).Segment) Then
-                        EvaluateSignals(_chartColumn, _pointIndex, _chartKind, _parameters, _centerTable, _bandMatrix, _centerValues, _influenceMatrix, _subgroupResults, _indexB, _panelForm)
+                        EvaluateRules(_chartColumn, _pointIndex, _chartKind, _parameters, _centerTable, _bandMatrix, _centerValues, _influenceMatrix, _subgroupResults, _indexB, _panelForm)
 
                         ' The first flagged pattern wins. The lowest-numbered rule is recorded and
                         ' later ones are ignored for this point.
