@@ -261,7 +261,7 @@ Partial Public NotInheritable Class GrdFrm
         Call UpdateStatusForSelection()
         Call ApplyFocusRenderers(_activeViewKind)
     End Sub
-    Friend Sub OnSheetViewChanged(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.SheetViewEventArgs)
+    Friend Sub OnSheetViewChanged(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.SheetViewEventArgs) Handles PreviewSpread.Change
         'Save the row and column and information whenever a new cell has been selected or the user leaves the spreadsheet.
         If Not GlobalSettings.IsPValueShown Then
             ' GrdFrmLoadedFlag also guards against re-entry. It is cleared around the write below,
@@ -317,7 +317,7 @@ Partial Public NotInheritable Class GrdFrm
     End Sub
 
 
-    Private Sub OnEditModeEntered(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnEditModeEntered(ByVal sender As Object, ByVal e As EventArgs) Handles PreviewSpread.EditModeOn
         ' This is added on every edit entry and removed on exit. If the two do not stay paired,
         ' the handler stacks up and the menu opens more than once.
         AddHandler PreviewSpread.EditingControl.MouseDown, AddressOf OnEditorContextMouseDown ' The MouseDown event is undefined for the regular spreadsheet event hander.
@@ -342,7 +342,7 @@ Partial Public NotInheritable Class GrdFrm
         _analysisSession = AppEnums.AnalysisSession.Critical
         Call FormatParser.SetArrowKeyHandling(PreviewSpread, _cellValue)
     End Sub
-    Private Sub OnEditModeExited(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnEditModeExited(ByVal sender As Object, ByVal e As EventArgs) Handles PreviewSpread.EditModeOff
         'This multiple use routine is important, since the user can edit without clicking on the sheet.
 
         RemoveHandler PreviewSpread.EditingControl.MouseDown, AddressOf OnEditorContextMouseDown 'This is so the Mouse Down event wont give the wrong menu when not in the editor mode.

@@ -414,7 +414,7 @@ Partial Public NotInheritable Class GrdFrm
 
 	End Sub
 
-	Private Sub HandleEditorNotify(ByVal eventSender As System.Object, ByVal eventArgs As FarPoint.Win.Spread.EditorNotifyEventArgs)
+	Private Sub HandleEditorNotify(ByVal eventSender As System.Object, ByVal eventArgs As FarPoint.Win.Spread.EditorNotifyEventArgs) Handles PreviewSpread.EditChange
 
 		GetEditorTextBox().Text = eventArgs.EditingControl.Text
 

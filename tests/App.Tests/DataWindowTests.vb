@@ -1,0 +1,41 @@
+''' <summary>
+''' A value typed into the data window's sheet shows in the window and reaches the procedures:
+''' the data window comes from AppHost as the program's one instance, the typing goes through the
+''' grid's editor and the window's edit handlers, and ProcDataHelpers.GetSheetValue, the reader
+''' the procedures call, gives it back. The form is not shown: its Load reads images that the blank
+''' string store cannot name, so the test sets what the start and the Load would have set.
+''' </summary>
+Public Class DataWindowTests
+
+    <Fact>
+    Public Sub ATypedValueShowsInTheDataWindowAndReachesTheProcedures()
+        Dim grd As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
+        Assert.Same(grd, AppHost.ActiveDataFactory.GetActiveForm())
+        ' The start reads the new sheet's size from the settings: 5 variables, 10 rows.
+        GlobalSettings.ChartHeight = 5
+        GlobalSettings.ChartLeft = 10
+        grd.ResetWorkbook()
+        grd.GrdFrmLoadedFlag = True
+
+        ' The user selects row 2 of variable 1 and types 42.5, then presses Enter.
+        grd.Sheet.SetActiveCell(1, 0)
+        grd.PreviewSpread.StartCellEditing("4", True)
+        grd.PreviewSpread.EditingControl.Text = "42.5"
+        Assert.Equal("42.5", grd.GetEditorTextBox().Text)
+        grd.PreviewSpread.StopCellEditing()
+        Assert.True(grd.Menu_Edit_Undo.Enabled)
+
+        ' A procedure reads variable 1, row 2 (1-based) as a number: 42.5.
+        Dim rec As New Values.ValueType
+        rec.VarNo = 1
+        rec.Row = 2
+        rec.InternalType = ZENDEZO.Enums._InternalType.Numeric
+        Assert.Equal(42.5, ProcDataHelpers.GetSheetValue(rec))
+        Assert.False(rec.IsMissing)
+
+        ' A closed data window is made again on the next use.
+        grd.Dispose()
+        Assert.NotSame(grd, AppHost.Forms.GetGrdForm())
+    End Sub
+
+End Class
