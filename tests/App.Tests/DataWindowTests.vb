@@ -38,4 +38,39 @@ Public Class DataWindowTests
         Assert.NotSame(grd, AppHost.Forms.GetGrdForm())
     End Sub
 
+    ''' <summary>
+    ''' What the data window makes of typed text in a numeric variable: a percent becomes its fraction,
+    ''' and a word stays text that the procedures read as a missing value.
+    ''' </summary>
+    <Fact>
+    Public Sub TypedPercentsBecomeFractionsAndTypedWordsAreMissingToTheProcedures()
+        Dim grd As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
+        GlobalSettings.ChartHeight = 5
+        GlobalSettings.ChartLeft = 10
+        ' The start takes the percent symbol from the culture.
+        Values.NumberFormat = Globalization.CultureInfo.CurrentCulture.NumberFormat
+        GlobalSettings.PrinterPort = Values.NumberFormat.PercentSymbol
+        grd.ResetWorkbook()
+        grd.GrdFrmLoadedFlag = True
+
+        ' Variable 3: "12%" in row 1 and "abc" in row 2.
+        grd.Sheet.SetActiveCell(0, 2)
+        grd.PreviewSpread.StartCellEditing("1", True)
+        grd.PreviewSpread.EditingControl.Text = "12%"
+        grd.PreviewSpread.StopCellEditing()
+        grd.Sheet.SetActiveCell(1, 2)
+        grd.PreviewSpread.StartCellEditing("a", True)
+        grd.PreviewSpread.EditingControl.Text = "abc"
+        grd.PreviewSpread.StopCellEditing()
+
+        ' 12% is 12 / 100 = 0.12; a word in a numeric variable is the missing value -1.7E+308.
+        Dim rec As New Values.ValueType
+        rec.VarNo = 3
+        rec.InternalType = ZENDEZO.Enums._InternalType.Numeric
+        Assert.Equal(0.12, ProcDataHelpers.GetRowValue(1, rec))
+        Assert.False(rec.IsMissing)
+        Assert.Equal(-1.7E+308, ProcDataHelpers.GetRowValue(2, rec))
+        Assert.True(rec.IsMissing)
+    End Sub
+
 End Class
