@@ -26,7 +26,8 @@ Partial Module ChartBuilder
     ''' <summary>
     ''' This builds one category per row of BoxPlotIn.SPL. The first row becomes category index 0.
     ''' </summary>
-    Public Sub BuildBoxPlotSeries(ByVal BoxPlotIn As BoxPlotInStructure, ByVal BarChart As BarChart3DStructure, ByRef Chart As NChart)
+    ' Passed ByRef: Mono will not pass a structure of 10,000 bytes or more by value.
+    Public Sub BuildBoxPlotSeries(ByRef BoxPlotIn As BoxPlotInStructure, ByVal BarChart As BarChart3DStructure, ByRef Chart As NChart)
 
         ' Existing series are cleared so that calling this again replaces the chart contents
         ' instead of adding to them.
@@ -166,7 +167,8 @@ Partial Module ChartBuilder
     ''' This builds one series per level of the second grouping factor. Each series takes only the
     ''' rows whose Grp2 equals that level, in row order.
     ''' </summary>
-    Public Sub BuildGroupedBoxPlotSeries(ByVal BoxPlotIn As BoxPlotInStructure, ByVal BarChart As BarChart3DStructure, ByRef Chart As NChart)
+    ' Passed ByRef: Mono will not pass a structure of 10,000 bytes or more by value.
+    Public Sub BuildGroupedBoxPlotSeries(ByRef BoxPlotIn As BoxPlotInStructure, ByVal BarChart As BarChart3DStructure, ByRef Chart As NChart)
 
         ' Existing series are cleared so that calling this again replaces the chart contents
         ' instead of adding to them.

@@ -10,7 +10,8 @@ Imports Reporting.ContourRenderer
 Namespace Reporting
 Partial Module ChartBuilder
 
-Public Sub ConfigureBarLegend(ByVal Q As SpInParmsType, ByVal NumSeries As Integer, ByVal GroupNames() As String, ByVal BarS As BarStructure, ByVal Shape As BarShape, ByVal QLeg As LegendType, ByRef MySeries As NSeriesCollection, ByRef Legend As NLegend)
+' Passed ByRef: Mono will not pass a structure of 10,000 bytes or more by value.
+Public Sub ConfigureBarLegend(ByRef Q As SpInParmsType, ByVal NumSeries As Integer, ByVal GroupNames() As String, ByVal BarS As BarStructure, ByVal Shape As BarShape, ByVal QLeg As LegendType, ByRef MySeries As NSeriesCollection, ByRef Legend As NLegend)
     'Purpose: Fill legend 
     '  Variables: NumSeries - Number of plots to display
     '             GroupNames - Names of groups on X axis

@@ -187,7 +187,8 @@ Partial Module LegendDrawing
         End If
 
     End Sub
-    Public Sub ComputeAxisScale(ByVal I As Integer, ByRef X As LegendStructures.AxisParmsType, ByVal Sp As LegendStructures.SpInParmsType, ByRef Gr As System.Drawing.Graphics, Optional ByVal AdjSuccess As Boolean = False)
+    ' Passed ByRef: Mono will not pass a structure of 10,000 bytes or more by value.
+    Public Sub ComputeAxisScale(ByVal I As Integer, ByRef X As LegendStructures.AxisParmsType, ByRef Sp As LegendStructures.SpInParmsType, ByRef Gr As System.Drawing.Graphics, Optional ByVal AdjSuccess As Boolean = False)
 
         'THIS SUBROUTINE SETS THE MINIMUM AND MAXIMUM OF THE X OR
         'Y AXES

@@ -252,7 +252,8 @@ Partial Module PlotRenderer3
     End Sub
 
 
-    Public Sub FillTemplateText(ByRef TextLine As TextLineStructure, ByVal SpInParms As SpInParmsType)
+    ' Passed ByRef: Mono will not pass a structure of 10,000 bytes or more by value.
+    Public Sub FillTemplateText(ByRef TextLine As TextLineStructure, ByRef SpInParms As SpInParmsType)
         ' Text is saved before tokens are replaced so RestoreTextLine can bring the tokens back
         ' for the next fill.
         TextLine.TextTemp = TextLine.Text
