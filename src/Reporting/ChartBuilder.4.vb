@@ -9,7 +9,8 @@ Partial Module ChartBuilder
     ''' Rebuilds every series of Chart1: one point series per group, then one extra two-point line
     ''' series per visible point for each residual line and each active projection line or bar.
     ''' </summary>
-    Public Sub BuildScatterSeries(Data As ScatterPlot3DModule.ScatterPlot3DInType, SP As ScatterPlot3DModule.ScatterPlot3DType, GrData() As LegendStructures.GroupStatistics, ByRef Chart1 As Nevron.Chart.NChart)
+    ' Passed ByRef: Mono will not pass a structure of 10,000 bytes or more by value.
+    Public Sub BuildScatterSeries(ByRef Data As ScatterPlot3DModule.ScatterPlot3DInType, SP As ScatterPlot3DModule.ScatterPlot3DType, GrData() As LegendStructures.GroupStatistics, ByRef Chart1 As Nevron.Chart.NChart)
         Dim BrushI As SymbolStructure
         Dim Ax, Ay, Az, Bx, By, Bz As Double
         Dim Grp As Integer

@@ -9,7 +9,8 @@ Partial Module ChartBuilder
     '   of each group
     '-------------------------------------------------------------
 
-    Public Sub BuildRegressionSurfaces(ByVal pNSP As ScatterPlot3DModule.ScatterPlot3DInType, _
+    ' Passed ByRef: Mono will not pass a structure of 10,000 bytes or more by value.
+    Public Sub BuildRegressionSurfaces(ByRef pNSP As ScatterPlot3DModule.ScatterPlot3DInType, _
                              ByVal pNS As ScatterPlot3DModule.ScatterPlot3DType, _
                              ByVal pStats() As LegendStructures.GroupStatistics, ByRef pC As NChart)
 

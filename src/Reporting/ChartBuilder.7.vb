@@ -86,7 +86,8 @@ Partial Module ChartBuilder
 
     End Sub
 
-    Public Sub ConfigureScatterLegend(ByVal parms As LegendStructures.SpInParmsType, ByVal numberOfGroups As Integer, ByVal symbolGroups As LegendStructures.SymbolGroupsStructure, ByVal legendSettings As LegendStructures.LegendType, ByRef seriesCollection As NSeriesCollection, ByRef legend As NLegend)
+    ' Passed ByRef: Mono will not pass a structure of 10,000 bytes or more by value.
+    Public Sub ConfigureScatterLegend(ByRef parms As LegendStructures.SpInParmsType, ByVal numberOfGroups As Integer, ByVal symbolGroups As LegendStructures.SymbolGroupsStructure, ByVal legendSettings As LegendStructures.LegendType, ByRef seriesCollection As NSeriesCollection, ByRef legend As NLegend)
         'Adds the legend for a scatter plot
         Dim frameWidth As Integer
         Dim fillTransparency As Integer

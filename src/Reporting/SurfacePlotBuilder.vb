@@ -1472,7 +1472,8 @@ Namespace Reporting
         ''' <summary>
         ''' When the legend is inactive it is hidden and nothing else is set.
         ''' </summary>
-        Public Sub ConfigureLegend(ByVal d As SpInParmsType, ByRef e As SurfacePlot3DType, _
+        ' Passed ByRef: Mono will not pass a structure of 10,000 bytes or more by value.
+        Public Sub ConfigureLegend(ByRef d As SpInParmsType, ByRef e As SurfacePlot3DType, _
                                    ByRef g As Nevron.Chart.NMeshSurfaceSeries, ByRef i As Nevron.Chart.NLegend)
             Dim W As Int32
 
