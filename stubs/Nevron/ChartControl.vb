@@ -506,6 +506,25 @@ Namespace Nevron.Chart.WinForm
             Next
         End Function
 
+        ''' <summary>
+        ''' Where each bar of a series starts: a Stacked series sits on the tops of the bar series
+        ''' before it, any other series on its origin.
+        ''' </summary>
+        Private Function BarBases(ByVal chart As NChart, ByVal bar As NBarSeries, ByVal origin As Double) As Double()
+            Dim bases(Math.Max(0, bar.Values.Count - 1)) As Double
+            For i As Integer = 0 To bases.Length - 1
+                bases(i) = origin
+            Next
+            If bar.MultiBarMode <> MultiBarMode.Stacked Then Return bases
+            Dim below As NBarSeries = chart.Series.OfType(Of NBarSeries)().Where(Function(s) s.Visible).TakeWhile(Function(s) s IsNot bar).LastOrDefault()
+            If below Is Nothing Then Return bases
+            Dim belowBases() As Double = BarBases(chart, below, origin)
+            For i As Integer = 0 To Math.Min(bar.Values.Count, below.Values.Count) - 1
+                bases(i) = belowBases(i) + below.Values(i)
+            Next
+            Return bases
+        End Function
+
         Friend Sub ComputeRanges(ByVal chart As NChart)
             Dim geo As ChartGeometry = GeometryOf(chart)
             Dim lo() As Double = {Double.MaxValue, Double.MaxValue, Double.MaxValue}
@@ -516,6 +535,15 @@ Namespace Nevron.Chart.WinForm
                     Dim origin As Double = If(bar.OriginMode = SeriesOriginMode.CustomOrigin, bar.Origin, 0)
                     lo(1) = Math.Min(lo(1), origin) : hi(1) = Math.Max(hi(1), origin)
                     lo(0) = Math.Min(lo(0), -0.5) : hi(0) = Math.Max(hi(0), series.Values.Count - 0.5)
+                    If bar.MultiBarMode = MultiBarMode.Series Then
+                        hi(2) = Math.Max(hi(2), chart.Series.OfType(Of NBarSeries)().Where(Function(s) s.Visible).ToList().IndexOf(bar))
+                    End If
+                    ' A stacked bar reaches from the top of the bar below it.
+                    Dim bases() As Double = BarBases(chart, bar, origin)
+                    For i As Integer = 0 To series.Values.Count - 1
+                        lo(1) = Math.Min(lo(1), Math.Min(bases(i), bases(i) + series.Values(i)))
+                        hi(1) = Math.Max(hi(1), Math.Max(bases(i), bases(i) + series.Values(i)))
+                    Next
                 End If
                 For Each p As Double() In SeriesPoints(series)
                     For k As Integer = 0 To 2
@@ -842,16 +870,21 @@ Namespace Nevron.Chart.WinForm
 
         Private Sub PaintBars(ByVal g As Graphics, ByVal chart As NChart, ByVal geo As ChartGeometry, ByVal series As NBarSeries, ByVal slot As Integer, ByVal slots As Integer)
             Dim origin As Double = If(series.OriginMode = SeriesOriginMode.CustomOrigin, series.Origin, Math.Max(geo.YMin, Math.Min(0, geo.YMax)))
+            Dim bases() As Double = BarBases(chart, series, origin)
             Dim share As Double = series.WidthPercent / 100.0
+            ' Clustered bars stand side by side; a Series bar stands in its own row along the depth.
+            Dim depth As Double = 0
+            If series.MultiBarMode = MultiBarMode.Series Then depth = slot
             If series.MultiBarMode = MultiBarMode.Clustered AndAlso slots > 1 Then share /= slots Else slot = 0 : slots = 1
             Dim i As Integer = 0
             For Each p As Double() In SeriesPoints(series)
                 Dim left As Double = p(0) - series.WidthPercent / 200.0 + slot * share
+                Dim z As Double = p(2) + depth
                 Dim corners() As PointF = {
-                    ToScreen(chart, geo, New Double() {left, origin, p(2)}),
-                    ToScreen(chart, geo, New Double() {left + share, origin, p(2)}),
-                    ToScreen(chart, geo, New Double() {left + share, p(1), p(2)}),
-                    ToScreen(chart, geo, New Double() {left, p(1), p(2)})}
+                    ToScreen(chart, geo, New Double() {left, bases(i), z}),
+                    ToScreen(chart, geo, New Double() {left + share, bases(i), z}),
+                    ToScreen(chart, geo, New Double() {left + share, bases(i) + p(1), z}),
+                    ToScreen(chart, geo, New Double() {left, bases(i) + p(1), z})}
                 Using b As New SolidBrush(If(series.FillStyles(i), series.FillStyle).GetColor())
                     g.FillPolygon(b, corners)
                 End Using

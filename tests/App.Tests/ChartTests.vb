@@ -1,13 +1,52 @@
 Imports System.Drawing
 
 ''' <summary>
-''' The 3D bar chart (BarChart3DFrm, one factor, bars): the program's series step puts one bar per
-''' row into the form's chart control, and the control's picture shows each bar at its height.
+''' The 3D bar chart (BarChart3DFrm): the program's series step puts the bars into the form's chart
+''' control, and the control's picture shows each bar in its group colour at its height.
 ''' </summary>
 Public Class ChartTests
 
     <Fact>
     Public Sub BarChart3DPaintsOneBarPerRowAtItsHeight()
+        Dim frm As ZENDEZO.BarChart3DFrm = OpenBarChart(ZENDEZO.Enums._FormType.BarChart3DFrm1)
+        frm.BoxPlotData.SPL.NumRows = 3
+        ReDim frm.BoxPlotData.XYData(3)
+        frm.BoxPlotData.XYData(1).Y = 2 : frm.BoxPlotData.XYData(2).Y = 5 : frm.BoxPlotData.XYData(3).Y = 3
+
+        ChartBuilder.BuildBoxPlotSeries(frm.BoxPlotData, frm.Chart, frm.ChartControl.Charts(0))
+
+        Assert.Equal(New Double() {2, 5, 3}, frm.ChartControl.Charts(0).Series(0).Values)
+        ' Each row's bar is filled in its group colour, from the origin 0 up to its value, rows left
+        ' to right: heights 2 : 5 : 3, so bar 1 is 2/5 = 0.4 and bar 3 is 3/5 = 0.6 of bar 2.
+        Dim bars() As Rectangle = PaintedBars(frm, 3)
+        Assert.True(bars(1).Left < bars(2).Left AndAlso bars(2).Left < bars(3).Left)
+        Assert.InRange(bars(1).Bottom - bars(2).Bottom, -2, 2)
+        Assert.InRange(bars(3).Bottom - bars(2).Bottom, -2, 2)
+        Assert.InRange(bars(1).Height / bars(2).Height, 0.37, 0.43)
+        Assert.InRange(bars(3).Height / bars(2).Height, 0.57, 0.63)
+    End Sub
+
+    <Fact>
+    Public Sub BarChart3DWithTwoFactorsStacksTheSecondLevelOnTheFirst()
+        Dim frm As ZENDEZO.BarChart3DFrm = OpenBarChart(ZENDEZO.Enums._FormType.BarChart3DFrm2)
+        frm.Chart.BarS.Stack = 2
+        frm.BoxPlotData.SPL.NumRows = 2
+        frm.BoxPlotData.SPL.NumGrp2s = 2
+        ReDim frm.BoxPlotData.XYData(2)
+        frm.BoxPlotData.XYData(1).Y = 2 : frm.BoxPlotData.XYData(1).Grp2 = 1
+        frm.BoxPlotData.XYData(2).Y = 5 : frm.BoxPlotData.XYData(2).Grp2 = 2
+
+        ChartBuilder.BuildGroupedBoxPlotSeries(frm.BoxPlotData, frm.Chart, frm.ChartControl.Charts(0))
+
+        ' One series per second-factor level; stacked, the level-2 bar (5) starts where the level-1
+        ' bar (2) ends, so it is 5/2 = 2.5 times as tall and the column reaches 7.
+        Dim bars() As Rectangle = PaintedBars(frm, 2)
+        Assert.InRange(bars(1).Top - bars(2).Bottom, 0, 4)
+        Assert.InRange(bars(2).Height / bars(1).Height, 2.35, 2.65)
+    End Sub
+
+    ''' <summary>The bar chart form with the defaults of a plot that has no saved settings.</summary>
+    Private Shared Function OpenBarChart(ByVal formType As ZENDEZO.Enums._FormType) As ZENDEZO.BarChart3DFrm
         ' What the start sets before any plot: number format, default colours, fills, lines, symbols.
         Values.NumberFormat = Globalization.CultureInfo.CurrentCulture.NumberFormat
         GlobalSettings.DefaultMargin.Initialize(0)
@@ -16,48 +55,39 @@ Public Class ChartTests
         GlobalSettings.PageDimension.FillSymbols()
         Dim frm As ZENDEZO.BarChart3DFrm = AppHost.Forms.BarChart3DFrm
         frm.Chart.PlotType = BarChartRenderer.PlotKind.First
-        ' No saved settings: the one-factor bar defaults. Under the blank string store they stop
-        ' at the axis number formats (StrDup of an empty store string), after the bar settings.
+        ' Under the blank string store the defaults stop at the axis number formats (StrDup of an
+        ' empty store string), after the bar settings that the series step reads.
         Try
-            frm.Chart.LoadFromString(ZENDEZO.Enums._FormType.BarChart3DFrm1, "")
+            frm.Chart.LoadFromString(formType, "")
         Catch ex As ArgumentException
         End Try
-        frm.BoxPlotData.SPL.NumRows = 3
+        frm.BoxPlotData = New LegendDrawing.BoxPlotInStructure
         ReDim frm.BoxPlotData.SPL.GroupName(3)
-        ReDim frm.BoxPlotData.XYData(3)
-        frm.BoxPlotData.XYData(1).Y = 2 : frm.BoxPlotData.XYData(2).Y = 5 : frm.BoxPlotData.XYData(3).Y = 3
-        Dim control As Nevron.Chart.WinForm.NChartControl = frm.ChartControl
-        control.Size = New Size(400, 300)
+        frm.ChartControl.Size = New Size(400, 300)
+        Return frm
+    End Function
 
-        ChartBuilder.BuildBoxPlotSeries(frm.BoxPlotData, frm.Chart, control.Charts(0))
-
-        Assert.Equal(New Double() {2, 5, 3}, control.Charts(0).Series(0).Values)
-        ' Each row's bar is filled in its group colour, from the origin 0 up to its value, rows left
-        ' to right: heights 2 : 5 : 3, so bar 1 is 2/5 = 0.4 and bar 3 is 3/5 = 0.6 of bar 2.
-        Dim left(3), top(3), bottom(3) As Integer
+    ''' <summary>Where the chart control paints the fill colour of each group 1 to count.</summary>
+    Private Shared Function PaintedBars(ByVal frm As ZENDEZO.BarChart3DFrm, ByVal count As Integer) As Rectangle()
+        Dim bars(count) As Rectangle
         Using bmp As New Bitmap(400, 300)
-            control.DrawToBitmap(bmp, New Rectangle(0, 0, 400, 300))
-            For row As Integer = 1 To 3
-                Dim fill As Integer = AxisHelper.SelectFillFormat(row, frm.Chart.BarS.FillGroups).Fill.SolidColor.ToArgb()
-                left(row) = Integer.MaxValue : top(row) = Integer.MaxValue : bottom(row) = -1
+            frm.ChartControl.DrawToBitmap(bmp, New Rectangle(0, 0, 400, 300))
+            For group As Integer = 1 To count
+                Dim fill As Integer = AxisHelper.SelectFillFormat(group, frm.Chart.BarS.FillGroups).Fill.SolidColor.ToArgb()
+                Dim left As Integer = 400, top As Integer = 300, right As Integer = -1, bottom As Integer = -1
                 For x As Integer = 0 To 399
                     For y As Integer = 0 To 299
                         If bmp.GetPixel(x, y).ToArgb() = fill Then
-                            left(row) = Math.Min(left(row), x)
-                            top(row) = Math.Min(top(row), y)
-                            bottom(row) = Math.Max(bottom(row), y)
+                            left = Math.Min(left, x) : top = Math.Min(top, y)
+                            right = Math.Max(right, x) : bottom = Math.Max(bottom, y)
                         End If
                     Next
                 Next
-                Assert.True(bottom(row) >= 0, "no pixel of bar " & row)
+                Assert.True(bottom >= 0, "no pixel of group " & group)
+                bars(group) = Rectangle.FromLTRB(left, top, right, bottom)
             Next
         End Using
-        Assert.True(left(1) < left(2) AndAlso left(2) < left(3))
-        Assert.InRange(bottom(1) - bottom(2), -2, 2)
-        Assert.InRange(bottom(3) - bottom(2), -2, 2)
-        Dim tallest As Double = bottom(2) - top(2)
-        Assert.InRange((bottom(1) - top(1)) / tallest, 0.37, 0.43)
-        Assert.InRange((bottom(3) - top(3)) / tallest, 0.57, 0.63)
-    End Sub
+        Return bars
+    End Function
 
 End Class
