@@ -1154,7 +1154,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
     Friend WithEvents TextBoxI As RenlevoControls.TextBoxNC
     Friend WithEvents TextBoxH As RenlevoControls.TextBoxNC
     Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
-    Friend WithEvents PictureBoxNC1 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBoxNC1 As RenlevoControls.PictureBoxNC
     Friend WithEvents ButtonB As RenlevoControls.ButtonNC
     Friend WithEvents Button114 As RenlevoControls.ButtonNC
     Friend WithEvents ButtonE As RenlevoControls.ButtonNC
@@ -3435,7 +3435,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         Me.TextBoxI = New RenlevoControls.TextBoxNC()
         Me.TextBoxH = New RenlevoControls.TextBoxNC()
         Me.BackgroundWorker1 = New System.ComponentModel.BackgroundWorker()
-        Me.PictureBoxNC1 = New System.Windows.Forms.PictureBox()
+        Me.PictureBoxNC1 = New RenlevoControls.PictureBoxNC()
         Me.ButtonB = New RenlevoControls.ButtonNC()
         Me.Button114 = New RenlevoControls.ButtonNC()
         Me.ButtonE = New RenlevoControls.ButtonNC()
