@@ -2963,7 +2963,7 @@ Partial NotInheritable Class PieChartFrm
         Me.tabPanel12.Controls.Add(Me._checkLegendShowGroupsPieOut)
         Me.tabPanel12.Controls.Add(Me.BlueBorderPanel1)
         Me.tabPanel12.Controls.Add(Me.PanelNc1)
-        Me.tabPanel12.Controls.Add(Me.BlueBorderPanel2)
+        Me.SplitContainer3.Panel2.Controls.Add(Me.BlueBorderPanel2)
         Me.tabPanel12.Controls.Add(Me.PanelNc2)
         Me.tabPanel12.Controls.Add(Me.ButtonNc1)
         Me.tabPanel12.Controls.Add(Me.ButtonNc2)
