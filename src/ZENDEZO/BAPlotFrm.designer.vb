@@ -494,7 +494,7 @@ Partial Public NotInheritable Class BAPlotFrm
     Friend WithEvents RadioButton4 As RenlevoControls.RadioButtonNC
     Friend WithEvents RectangleShape76 As Microsoft.VisualBasic.PowerPacks.RectangleShape
     Friend WithEvents RefYTextBox As RenlevoControls.TextBoxNC
-    Friend WithEvents ResetButton As RenlevoControls.ButtonNC
+    Friend WithEvents ResetButton As RenlevoControls.ButtonOrange
     Friend WithEvents ResetButton2 As RenlevoControls.ButtonNC
     Friend WithEvents RunButtonAlt As RenlevoControls.ButtonNC
     Friend WithEvents SaveButton As RenlevoControls.ButtonNC
@@ -2852,7 +2852,7 @@ Partial Public NotInheritable Class BAPlotFrm
         Me.RadioButton4 = New RenlevoControls.RadioButtonNC()
         Me.RectangleShape76 = New Microsoft.VisualBasic.PowerPacks.RectangleShape()
         Me.RefYTextBox = New RenlevoControls.TextBoxNC()
-        Me.ResetButton = New RenlevoControls.ButtonNC()
+        Me.ResetButton = New RenlevoControls.ButtonOrange()
         Me.ResetButton2 = New RenlevoControls.ButtonNC()
         Me.RunButtonAlt = New RenlevoControls.ButtonNC()
         Me.SaveButton = New RenlevoControls.ButtonNC()

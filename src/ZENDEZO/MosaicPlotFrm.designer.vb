@@ -424,7 +424,7 @@ Partial Class MosaicPlotFrm
     Friend WithEvents ToolbarPanel2 As RenlevoControls.PanelNC
     Friend WithEvents ResetMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Panel64 As RenlevoControls.PanelNC
-    Friend WithEvents HelpButton As RenlevoControls.ButtonNC
+    Friend WithEvents HelpButton As RenlevoControls.ButtonOrange
     Friend WithEvents TabControl As System.Windows.Forms.TabControl
     Friend WithEvents CenterLine As RenlevoControls.HeadingLine
     Friend WithEvents SplitContainer As System.Windows.Forms.SplitContainer
@@ -2266,7 +2266,7 @@ Partial Class MosaicPlotFrm
         Me.ToolbarPanel2 = New RenlevoControls.PanelNC()
         Me.ResetMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.Panel64 = New RenlevoControls.PanelNC()
-        Me.HelpButton = New RenlevoControls.ButtonNC()
+        Me.HelpButton = New RenlevoControls.ButtonOrange()
         Me.TabControl = New System.Windows.Forms.TabControl()
         Me.CenterLine = New RenlevoControls.HeadingLine()
         Me.SplitContainer = New System.Windows.Forms.SplitContainer()
