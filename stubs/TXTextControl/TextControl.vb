@@ -48,6 +48,9 @@ Namespace TXTextControl
             HideSelection = False
             DetectUrls = False
             AcceptsTab = True
+            ' Report lines stay as written: once the window is shown, Mono's RichTextBox loses the
+            ' chain of lines it wraps, and setting a paragraph's alignment then fails.
+            WordWrap = False
             _selection = New Selection(Me)
             _targets = New DocumentTargetCollection(Me)
             _images = New ImageCollection(Me)
