@@ -7,6 +7,31 @@ Public Class OptimizationTests
 
     <Fact>
     Public Sub MinCostFlowSolvesATwoArcProgramAndReportsTheLeastCost()
+        ' Two arcs from S to T: x1 costs 3 a unit and carries at most 4, x2 costs 5 and has no
+        ' capacity; S supplies 6 and T takes 6 (supply -6), so x1 + x2 = 6. The cheap arc fills
+        ' first: x1 = 4, x2 = 2, least cost 3 * 4 + 5 * 2 = 22. One line per arc that carries
+        ' flow (from, to, cost, flow), then the total; the blank store's column separator is
+        ' empty, so the cells of a line run together.
+        Dim shown As String = RunMinCostFlow(6, -6)
+        Assert.Contains("ST34", shown)
+        Assert.Contains("ST52", shown)
+        Assert.Contains("22", shown.Substring(shown.IndexOf("ST52") + 4))
+    End Sub
+
+    <Fact>
+    Public Sub MinCostFlowLeavesASurplusOfSupplyOrDemandUnshipped()
+        ' S supplies 8 but T takes 6: S may keep 2 (x1 + x2 <= 8, x1 + x2 = 6). S supplies 6 but
+        ' T asks 8: T goes short by 2 (x1 + x2 = 6, x1 + x2 <= 8). Both ship 6 as above, cost 22.
+        For Each supplies As Integer() In {({8, -6}), ({6, -8})}
+            Dim shown As String = RunMinCostFlow(supplies(0), supplies(1))
+            Assert.Contains("ST34", shown)
+            Assert.Contains("ST52", shown)
+            Assert.Contains("22", shown.Substring(shown.IndexOf("ST52") + 4))
+        Next
+    End Sub
+
+    ''' <summary>Runs procedure 369 on the two arcs from S to T with the given node supplies.</summary>
+    Private Function RunMinCostFlow(ByVal supplyS As Integer, ByVal supplyT As Integer) As String
         ' The report window's Load stops at HelpMenuHandlers.AttachMenuHandlers (menu items the
         ' window lacks); Mono then closes every form unless the application handles the fault.
         Dim loadFaults As New List(Of Exception)
@@ -18,13 +43,10 @@ Public Class OptimizationTests
             GlobalSettings.CurrentTextLine.Font.FontName = "Arial"
             GlobalSettings.CurrentTextLine.Font.Size = 10
 
-            ' Columns: from, to, cost, capacity, node, supply. Two arcs from S to T: x1 costs 3 a
-            ' unit and carries at most 4, x2 costs 5 and has no capacity; S supplies 6 and T takes
-            ' 6 (supply -6), so x1 + x2 = 6. The cheap arc fills first: x1 = 4, x2 = 2, least cost
-            ' 3 * 4 + 5 * 2 = 22.
+            ' Columns: from, to, cost, capacity, node, supply.
             Dim sheet = AppHost.Forms.GetGrdForm().Sheet
             sheet.ClearRange(-1, -1, 0, 0, True)
-            Dim cells(,) As Object = {{"S", "T", 3, 4, "S", 6}, {"S", "T", 5, Nothing, "T", -6}}
+            Dim cells(,) As Object = {{"S", "T", 3, 4, "S", supplyS}, {"S", "T", 5, Nothing, "T", supplyT}}
             For r As Integer = 0 To 1
                 For c As Integer = 0 To 5
                     sheet.Cells(r, c).Value = cells(r, c)
@@ -49,16 +71,10 @@ Public Class OptimizationTests
             Dim procId As Integer = 369
             Dim newProc As New ZENDEZO.MinCostFlowCode
             newProc.RunFlowAnalysis(procId, objects, New ZENDEZO.PanelFrm())
-
-            Dim shown As String = GlobalSettings.LastOutputForm.textControl1.Text
-            ' One line per arc that carries flow (from, to, cost, flow), then the total; the blank
-            ' store's column separator is empty, so the cells of a line run together.
-            Assert.Contains("ST34", shown)
-            Assert.Contains("ST52", shown)
-            Assert.Contains("22", shown.Substring(shown.IndexOf("ST52") + 4))
+            Return GlobalSettings.LastOutputForm.textControl1.Text
         Finally
             RemoveHandler System.Windows.Forms.Application.ThreadException, keepFault
         End Try
-    End Sub
+    End Function
 
 End Class
