@@ -22,7 +22,8 @@ runner="$packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 export MONO_IOMAP=all
 log=$(mktemp)
 status=0
-xvfb-run -a mono "$runner" tests/App.Tests/bin/Debug/net48/App.Tests.dll 2>&1 | tee "$log" || status=$?
+# The tests create the program's forms, which share one window system: they run one at a time.
+xvfb-run -a mono "$runner" tests/App.Tests/bin/Debug/net48/App.Tests.dll -parallel none 2>&1 | tee "$log" || status=$?
 summary=$(grep -E 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+' "$log" | tail -1 || true)
 if [ -z "$summary" ]; then
   echo "0 passed, 1 failed"
