@@ -798,8 +798,9 @@ Finish:
         End If
 
         position = InStr(text, find)
-        ' Each pass searches again from the start of the shortened text.
-        Do Until position < 1
+        ' Each pass searches again from the start of the shortened text. An empty find, which
+        ' InStr reports at position 1, matches nothing, as in ReplaceWithMode.
+        Do Until position < 1 Or Len(find) < 1
             text = Left(text, position - 1) & Right(text, Len(text) - position)
             position = InStr(text, find)
         Loop

@@ -312,7 +312,8 @@ Namespace Reporting
 			text = Replace(text, StringTable.ReadString(78222), StringTable.ReadString(50523))
 			' Replace makes one non-overlapping pass, and its output can contain the pattern
 			' again, so it repeats until none is left.
-			Do While InStr(text, StringTable.ReadString(121311)) > 0
+			' An empty pattern, which InStr reports at position 1 and Replace leaves in place, ends it.
+			Do While InStr(text, StringTable.ReadString(121311)) > 0 And Len(StringTable.ReadString(121311)) > 0
 				text = Replace(text, StringTable.ReadString(121311), StringTable.ReadString(50523))
 			Loop
 
@@ -544,8 +545,8 @@ Namespace Reporting
 			Dim partLength As Integer
 
 			' Repeats are collapsed first, so empty parts can arise only from a leading or
-			' trailing separator.
-			Do While InStr(text, StringTable.ReadString(121311)) > 0
+			' trailing separator. An empty pattern matches nothing.
+			Do While InStr(text, StringTable.ReadString(121311)) > 0 And Len(StringTable.ReadString(121311)) > 0
 				text = ListSamples.ReplaceWithMode(0, text, StringTable.ReadString(121311), StringTable.ReadString(50523))
 			Loop
 

@@ -1,0 +1,72 @@
+''' <summary>
+''' The two-sample t-test (procedure 414, TwoSampleReport): a response column and a group column
+''' typed into the data window, the procedure window's panel pointing at them, and the report window
+''' showing each group's count, mean and standard deviation and the t-test's difference, standard
+''' error, t, df and probability.
+''' </summary>
+Public Class ProcedureTests
+
+    <Fact>
+    Public Sub TwoSampleTTestReportsGroupStatisticsAndProbability()
+        ' Group 1 holds 4 to 8 and group 2 holds 1 to 5. Each mean is the middle value, 6 and 3;
+        ' each sum of squares is 4 + 1 + 0 + 1 + 4 = 10, so each standard deviation is
+        ' Sqrt(10 / 4) = 1.5811. The pooled variance is (10 + 10) / 8 = 2.5 and the standard error
+        ' of the difference Sqrt(2.5 * (1/5 + 1/5)) = 1, so t = (6 - 3) / 1 = 3 on 8 df. For even
+        ' df, P(T > t) = 1/2 - 1/2 * Sqrt(1 - x) * (1 + x/2 + 3x^2/8 + 5x^3/16) with
+        ' x = 8 / (8 + 9) = 0.470588: 1/2 - 1/2 * 0.727607 * 1.350910 = 0.0085.
+        ' What the start sets: the data window's columns, sheets and per-column variable info, the
+        ' message table's size (its texts, like all the program's text, are blank here), the
+        ' precision exponent of the options window and the report font.
+        GlobalSettings.FirstRowIndex = 10
+        ReDim GlobalSettings.UpdateMessages(1000)
+        GlobalSettings.PlotTop = -12
+        GlobalSettings.PlotRatio = 10 ^ GlobalSettings.PlotTop
+        GlobalSettings.CurrentTextLine.Font.FontName = System.Drawing.SystemFonts.DefaultFont.Name
+        GlobalSettings.CurrentTextLine.Font.Size = 10
+        Dim grid As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
+        grid.WorkBooks_Init()
+        For row As Integer = 0 To 4
+            grid.Sheet.SetValue(row, 0, CDbl(row + 4))
+            grid.Sheet.SetValue(row, 1, 1.0)
+            grid.Sheet.SetValue(row + 5, 0, CDbl(row + 1))
+            grid.Sheet.SetValue(row + 5, 1, 2.0)
+        Next
+        ' The report windows as AutoReportModule.InitializeOutputFrames makes them, not shown: their
+        ' Load stops at menu names kept in the blank string store. For the same reason the run is
+        ' marked so that RestoreOutputView leaves the window hidden.
+        GlobalSettings.LastOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opStandardPrint, 0)
+        GlobalSettings.ActiveOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opGenerateOutput, 0)
+        GlobalSettings.IsProbabilityCalculated = True
+
+        ' The slots procedure 414's panel (DialogLayoutBuilder, Case 414) fills and its entry reads:
+        ' response column 1 grouped by column 2, 95% limits, alpha 0.05, the two-tailed choice,
+        ' the statistics and t-test sections, no plots, the first entry of each number format list.
+        Dim panel As New ZENDEZO.PanelFrm
+        ReDim panel.PanelObjects(156)
+        For slot As Integer = 0 To 156
+            ReDim panel.PanelObjects(slot).V(0)
+            panel.PanelObjects(slot).V(0) = 0
+        Next
+        panel.PanelObjects(122).V(0) = ZENDEZO.Enums._InputType.RespColGrpCol
+        panel.PanelObjects(63).V(0) = "1"
+        panel.PanelObjects(126).V(0) = "2"
+        panel.PanelObjects(127).V(0) = 1
+        panel.PanelObjects(129).V(0) = 1
+        panel.PanelObjects(142).V(0) = "95"
+        panel.PanelObjects(70).V(0) = "0.05"
+        panel.PanelObjects(149).V(0) = "0.05"
+
+        Dim procId As Integer = 414
+        Dim newProc As New TwoSampleReport
+        newProc.InitializePanel(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        ' The cells of a row stand side by side, as their separators are blank too: group, N, mean,
+        ' standard deviation; then difference, standard error, t, df and the probability.
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("1561.5811", report)
+        Assert.Contains("2531.5811", report)
+        Assert.Contains("31380.0085", report)
+    End Sub
+
+End Class
