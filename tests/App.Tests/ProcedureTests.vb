@@ -69,4 +69,25 @@ Public Class ProcedureTests
         Assert.Contains("31380.0085", report)
     End Sub
 
+    <Fact>
+    Public Sub UnequalVarianceTTestTakesWelchDegreesOfFreedom()
+        ' Group 1: n 5, sum of squares 40, so s^2 / n = 10 / 5 = 2; group 2: n 3, sum of squares 6,
+        ' so s^2 / n = 3 / 3 = 1. SE = Sqrt(2 + 1) = 1.7321 and t = 3 / 1.7321 = 1.7321. Welch df =
+        ' (2 + 1)^2 / (2^2 / 4 + 1^2 / 2) = 9 / 1.5 = 6. For even df, P(T > t) = 1/2 - 1/2 *
+        ' Sqrt(1 - x) * (1 + x/2 + 3x^2/8) with x = 6 / (6 + 3) = 2/3: 1/2 - 1/2 * 0.57735 * 1.5 =
+        ' 0.066987, and both tails give 0.1340.
+        GlobalSettings.PlotTop = -12
+        GlobalSettings.PlotRatio = 10 ^ GlobalSettings.PlotTop
+        Dim one, two As GroupSequentialModule.MeanType
+        Dim result As GroupSequentialModule.Ttest2TwoMeansType
+        one.N = 5 : one.Mean = 6 : one.SumSquares = 40 : one.Alpha = 0.05
+        two.N = 3 : two.Mean = 3 : two.SumSquares = 6 : two.Alpha = 0.05
+        MultiGroupAnalysis.TwoMeansTTest(one, two, result, 0, 0.05, 0.0, 0.0)
+        Assert.Equal(1.7321, result.Unequal.SE, 4)
+        Assert.Equal(1.7321, result.Unequal.TValue, 4)
+        Assert.Equal(6.0, result.Unequal.df, 10)
+        Assert.Equal(0.134, result.Unequal.TprobBoth, 4)
+        Assert.Equal(0.067, result.Unequal.TprobUpper, 4)
+    End Sub
+
 End Class
