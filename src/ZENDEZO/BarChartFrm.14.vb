@@ -106,7 +106,7 @@ Partial Public NotInheritable Class BarChartFrm
         InitSpinBox(FirstSpinBox, Chart.GapGroup)
         InitSpinBox(SecondSpinBox, Chart.GapSubgroup)
         ' UpdateGaps runs only after both gap values have been loaded into their spin boxes.
-        Chart.UpdateGaps()
+        Chart.CheckDefaults()
 
         titleItems = StringTable.ReadString(79924)
         ' Title indices 0 and 2 take their item lists from _textE and _textF. Indices 1 and 3
