@@ -488,7 +488,7 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
             ' Otherwise the base values are parsed from the spec text, and any parse problem
             ' arrives through ErrorMessage.
             PrimaryCurve.BaseFlag = 1
-            MessageWriter.ParseBaseValues(strataSpec, PrimaryCurve.NumStrata, PrimaryCurve.BaseRatios, PrimaryCurve.ErrorMessage)
+            MessageWriter.ExpandWeights(strataSpec, PrimaryCurve.NumStrata, PrimaryCurve.BaseRatios, PrimaryCurve.ErrorMessage)
         End If
 
         If Len(PrimaryCurve.ErrorMessage) > 0 Then
