@@ -107,7 +107,7 @@ Partial Friend NotInheritable Class ModelLoader
         Dim modelIndex As Integer
 
         Dim stepText As String
-        ModelConfigLoader.WriteReportSection(-3, model, None, MovePanelObjRuler, sectionNames, PanelFrm)
+        ReportBuilder2.BuildReportSection(-3, model, None, MovePanelObjRuler, sectionNames, PanelFrm)
 
         Call AutoReportModule.ResetDocumentState(None)
 
@@ -118,16 +118,16 @@ Partial Friend NotInheritable Class ModelLoader
 
             StyleMapper.AppendLine(PanelFrm.RichTextBox_Notes, stepText)
 
-            ModelConfigLoader.WriteReportSection(modelIndex, model, None, MovePanelObjRuler, sectionNames, PanelFrm)
+            ReportBuilder2.BuildReportSection(modelIndex, model, None, MovePanelObjRuler, sectionNames, PanelFrm)
 
             ' With the full-model flag set, sections 0 through 5 are written before the closing
             ' section -5.
             If model.FullModelFlag = 1 And modelIndex >= 5 Then
-                ModelConfigLoader.WriteReportSection(-5, model, None, MovePanelObjRuler, sectionNames, PanelFrm)
+                ReportBuilder2.BuildReportSection(-5, model, None, MovePanelObjRuler, sectionNames, PanelFrm)
                 Exit For
 
             ElseIf model.Pools(0).Likelihood = -10 ^ 20 And modelIndex >= 4 Then
-                ModelConfigLoader.WriteReportSection(-6, model, None, MovePanelObjRuler, sectionNames, PanelFrm)
+                ReportBuilder2.BuildReportSection(-6, model, None, MovePanelObjRuler, sectionNames, PanelFrm)
                 Exit For
             End If
         Next modelIndex
