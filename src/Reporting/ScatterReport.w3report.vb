@@ -1,9 +1,13 @@
 Namespace Reporting
 Partial Friend NotInheritable Class ScatterReport
 
+    ''' <summary>
+    ''' The report's rulers, 0 to 9 as Rulers is sized, which the tables apply and nothing else
+    ''' sets, in AutoReportModule.PlainRulers' plain form, set after the document is reset and
+    ''' before the first table, as the twin report ScatterPlotReport sets its own (InitializeOutput).
+    ''' </summary>
     Private Sub FillReferenceTable()
-        ' Stand-in: the first commit holds no part of this step and nothing beside its callers says what it writes or computes.
-        Throw New NotSupportedException("ScatterReport.FillReferenceTable")
+        Rulers = AutoReportModule.PlainRulers(9)
     End Sub
 
     Private Sub RunDataStorageProcedure()
