@@ -54,9 +54,37 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
         Throw New NotSupportedException("DiagnosticAccuracyModel.WriteGroupDifferences")
     End Sub
 
+    ''' <summary>
+    ''' The null model of the conditional logistic fit, the step its twin AreaCalculator takes at
+    ''' the same point (SummarizeNullModel): the model refitted with no columns but the intercept
+    ''' term's, whose log-likelihood is LLMin (the intercept-only model the term search starts
+    ''' from), the base of the share LastNormGrad, which is then taken again by the same rule as
+    ''' after the full fit.
+    ''' </summary>
     Private Sub ComputeModelSummary()
-        ' Stand-in: the first commit holds no part of this step and nothing beside its caller says what it does.
-        Throw New NotSupportedException("DiagnosticAccuracyModel.ComputeModelSummary")
+        Dim nullModel As RegressionMatrices.MLSubModelType = CType(_subModel.Clone(), RegressionMatrices.MLSubModelType)
+        Dim kept As Integer = 0
+        ReDim nullModel.IXD(PrimaryCurve.Model.NumXs)
+        If PrimaryCurve.Model.Intercept = 1 Then
+            For column As Integer = 1 To PrimaryCurve.Model.NumXs
+                If PrimaryCurve.Model.df(column).Term = 1 Then
+                    kept += 1
+                    nullModel.IXD(kept) = column
+                End If
+            Next column
+        End If
+        nullModel.NumActiveXs = kept
+        nullModel.SavePred = 0
+        nullModel.SaveHessian = 0
+        nullModel.SaveBeta = 0
+        ModelFitting.FitConditionalLogistic(ObservationTypesAlt, PrimaryCurve, nullModel, OwnerPanel)
+        If Len(PrimaryCurve.ErrorMessage) > 0 Then Exit Sub
+        PrimaryCurve.LLMin = nullModel.LogLike
+        If PrimaryCurve.LogLike > PrimaryCurve.LLMin Then
+            PrimaryCurve.LastNormGrad = Math.Abs(PrimaryCurve.LLMin - PrimaryCurve.LogLike) / Math.Abs(PrimaryCurve.LLSat - PrimaryCurve.LLMin)
+        Else
+            PrimaryCurve.LastNormGrad = 0.0#
+        End If
     End Sub
 
 End Class
