@@ -234,7 +234,7 @@ Partial Friend NotInheritable Class ChartNotesWriter
                 End If
 
                 If _currentIndex = Math.Abs(XbarPoints(CurrentIndex).Segment) Then
-                    Call SetRunsUp(_currentIndex, CurrentIndex, _columnIndex, _parameters, _centerValues, _sigmaTable, _factorMatrix, _rangeValues, XbarPoints, _scatterRanks, _panel)
+                    Call EvaluateRules(_currentIndex, CurrentIndex, _columnIndex, _parameters, _centerValues, _sigmaTable, _factorMatrix, _rangeValues, XbarPoints, _scatterRanks, _panel)
                     ' Only the lowest-numbered rule that fires is recorded for a point.
                     For _highlightIndex = 1 To _rulerIndex 'See if each run length is exceeded
                         If _scatterRanks(_highlightIndex) <> 0 Then

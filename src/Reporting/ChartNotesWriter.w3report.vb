@@ -9,14 +9,9 @@ Partial Friend NotInheritable Class ChartNotesWriter
         _rulers = AutoReportModule.PlainRulers(15)
     End Sub
 
+    ''' <summary>The run-rule exceptions of the current segment, under its title (ControlChartRules.WriteExceptionsSection).</summary>
     Private Sub WriteStageNotes()
-        ' Stand-in: the first commit holds no part of this step and nothing beside its callers says what it writes or computes.
-        Throw New NotSupportedException("ChartNotesWriter.WriteStageNotes")
-    End Sub
-
-    Private Sub SetRunsUp(ByRef groupIndex As Integer, ByRef pointIndex As Integer, ByRef columnIndex As Integer, ByRef parameters As ChartParameterTypes.QCXbarParmsType, ByRef centerValues(,) As Double, ByRef sigmaTable(,) As Double, ByRef factorMatrix(,) As Double, ByRef rangeValues(,) As Double, ByRef points() As ChartParameterTypes.Xbartype, ByRef ranks() As Integer, ByRef panel As ZENDEZO.PanelFrm)
-        ' Stand-in: the first commit holds no part of this step and nothing beside its callers says what it writes or computes.
-        Throw New NotSupportedException("ChartNotesWriter.SetRunsUp")
+        ControlChartRules.WriteExceptionsSection(_captionText, _currentIndex, _parameters, XbarPoints, _cursor)
     End Sub
 
 End Class
