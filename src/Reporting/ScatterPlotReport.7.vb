@@ -139,7 +139,7 @@ Partial Friend NotInheritable Class ScatterPlotReport
 		AutoReportModule.WriteCell(StringTable.ReadString(1289814), 0, ReportBuffer, 4, True, True, "", StringTable.ReadString(50523), 0)
 		AutoReportModule.AppendValues(TextTable(30), 0, ListSamples.FormatNumberValue(Series(ActiveSeriesIndex).Lowest, FormatStrings(3)), PrintMode, ListSamples.FormatNumberValue(Series(0).Lowest, FormatStrings(3)), PrintMode, ReportBuffer, "", 0)
 		AutoReportModule.AppendValues(StringTable.ReadString(868656), 0, ListSamples.FormatNumberValue(Series(ActiveSeriesIndex).Highest, FormatStrings(4)), PrintMode, ListSamples.FormatNumberValue(Series(0).Highest, FormatStrings(4)), PrintMode, ReportBuffer, "", 0)
-		PrintDetailSection()
+		FormatOutput()
 		AutoReportModule.ApplyKeepTogetherLayout(ReportBuffer, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1, 0.25, 0.5, 1, 0.5, 0.5, 0.5, 0.5, 0.25, 0.25, 0.25, 0.5, 0.5)
 	End Sub
 End Class

@@ -91,11 +91,6 @@ Partial Friend NotInheritable Class ScatterPlotReport
         Throw New NotSupportedException("ScatterPlotReport.PrintDescriptiveTable")
     End Sub
 
-    Private Sub PrintDetailSection()
-        ' Stand-in: the first commit holds no part of this step and nothing beside its callers says what it writes or computes.
-        Throw New NotSupportedException("ScatterPlotReport.PrintDetailSection")
-    End Sub
-
     Private Sub FormatOutput()
         ' Stand-in: the first commit holds no part of this step and nothing beside its callers says what it writes or computes.
         Throw New NotSupportedException("ScatterPlotReport.FormatOutput")
