@@ -12,20 +12,19 @@ Partial Friend NotInheritable Class ProjectData2
 
     ''' <summary>
     ''' The control limits section of the current column in the pooled pass, written when its
-    ''' panel flag (_drawRulers, item 46) is set.
+    ''' panel flag (_drawRulers, item 46) is set, as the
+    ''' control-chart twins write it (ControlChartRules.WriteLimitsSection).
     ''' </summary>
     Private Sub WriteChartHeader()
-        ' Stand-in: the first commit holds no part of this section and nothing beside its caller says which values it lists.
-        Throw New NotSupportedException("ProjectData2.WriteChartHeader")
+        ControlChartRules.WriteLimitsSection(_labelsB(_chartColumn), _chartColumn, _parameters, _docState)
     End Sub
 
     ''' <summary>
     ''' The exception notes of the current column in the subset pass, written when its panel flag
-    ''' (_drawFooters, item 48) is set.
+    ''' (_drawFooters, item 48) is set, as the control-chart twins write them (ControlChartRules.WriteExceptionsSection).
     ''' </summary>
     Private Sub WriteSubgroupExceptions()
-        ' Stand-in: the first commit holds no part of this section and nothing beside its caller says what it writes.
-        Throw New NotSupportedException("ProjectData2.WriteSubgroupExceptions")
+        ControlChartRules.WriteExceptionsSection(_labelsB(_chartColumn), _chartColumn, _parameters, _subgroupResults, _docState)
     End Sub
 
 End Class
