@@ -6,6 +6,15 @@ Partial Class GrdFrm
     Public WithEvents Procs_First As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Procs_Favorites As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Procs_Recent As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Menu_File_Open_SavedSessions As ToolStripMenuItem
+    Public WithEvents Menu_File_SaveAs_ExistingSession As ToolStripMenuItem
+    Public WithEvents Menu_Files_MoveTo As ToolStripMenuItem
+    Public WithEvents Menu_Edit_Paste_PasteSpecial As ToolStripMenuItem
+    Public WithEvents Menu_Data_SortMySheet As ToolStripMenuItem
+    Public WithEvents Menu_Window_Window_Window_Forget As ToolStripMenuItem
+    Public WithEvents Menu_Help_SeeExamples As ToolStripMenuItem
+    Public WithEvents Window_Output As ToolStripMenuItem
+    Public WithEvents Window_Gallery As ToolStripMenuItem
     Friend WithEvents viContextHideFilteredRowsItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents separatorTopPanel As RenlevoControls.PanelNC
     Friend WithEvents menuBarPanel As RenlevoControls.PanelNC
@@ -424,6 +433,24 @@ Partial Class GrdFrm
         Me.Procs_Favorites.Name = "Procs_Favorites"
         Me.Procs_Recent = New System.Windows.Forms.ToolStripMenuItem()
         Me.Procs_Recent.Name = "Procs_Recent"
+        Me.Menu_File_Open_SavedSessions = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_File_Open_SavedSessions.Name = "Menu_File_Open_SavedSessions"
+        Me.Menu_File_SaveAs_ExistingSession = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_File_SaveAs_ExistingSession.Name = "Menu_File_SaveAs_ExistingSession"
+        Me.Menu_Files_MoveTo = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Files_MoveTo.Name = "Menu_Files_MoveTo"
+        Me.Menu_Edit_Paste_PasteSpecial = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Edit_Paste_PasteSpecial.Name = "Menu_Edit_Paste_PasteSpecial"
+        Me.Menu_Data_SortMySheet = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Data_SortMySheet.Name = "Menu_Data_SortMySheet"
+        Me.Menu_Window_Window_Window_Forget = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Window_Window_Window_Forget.Name = "Menu_Window_Window_Window_Forget"
+        Me.Menu_Help_SeeExamples = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Help_SeeExamples.Name = "Menu_Help_SeeExamples"
+        Me.Window_Output = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Window_Output.Name = "Window_Output"
+        Me.Window_Gallery = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Window_Gallery.Name = "Window_Gallery"
         Me._components = New System.ComponentModel.Container()
         Me.dataVariableInfoGroupOrderItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Data_VariableInfo_Transformation = New System.Windows.Forms.ToolStripMenuItem()
@@ -1566,6 +1593,7 @@ Partial Class GrdFrm
         '
         'Menu_Data_Sort
         '
+        Me.Menu_Data_Sort.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Data_SortMySheet})
         Me.Menu_Data_Sort.Name = "Menu_Data_Sort"
         '
         'Menu_Data_Fill
@@ -1736,6 +1764,7 @@ Partial Class GrdFrm
         '
         'Menu_File_Open
         '
+        Me.Menu_File_Open.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_Open_SavedSessions})
         Me.Menu_File_Open.Name = "Menu_File_Open"
         '
         'Menu_File_Save
@@ -2035,7 +2064,7 @@ Partial Class GrdFrm
         '
         'Menu_Help
         '
-        Me.Menu_Help.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.helpUpdaterItem, Me.Menu_Help_SpreadsheetHelp, Me.Menu_Help_MoreHelp, Me.helpSeparator51, Me.Menu_Help_LicenseKey, Me.Menu_Help_Citation, Me.helpContactUsItem, Me.helpSeparator11, Me.Menu_Help_Support, Me.Menu_Help_Updates, Me.Menu_Help_PurchaseInfo, Me.helpSeparator12, Me.Menu_Help_About, Me.helpSeparator57, Me.helpSeparator58, Me.helpImportItem, Me.helpExportItem, Me.helpTransformationsItem, Me.helpFiltersItem, Me.helpSeparator59, Me.Menu_Help_Databases, Me.Menu_Help_ContactUs, Me.Menu_Help_HelpUpdater, Me.Menu_Help_DemoVideo, Me.Menu_Help_FeaturesVideo, Me.Menu_Help_Videos_DataWindow, Me.Menu_Help_Videos_GettingStarted, Me.Menu_Help_Videos_AllVideos, Me.Menu_Help_GettingStartedWindow, Me.Menu_Help_Videos_RenamingColumns, Me.Menu_Help_Videos_ColumnLabels, Me.Menu_Help_Videos_DataTypeFormat, Me.Menu_Help_Videos_ValueLabels, Me.Menu_Help_Videos_ValueOrder, Me.Menu_Help_Videos_Transformations, Me.Menu_Help_Videos_Filters, Me.Menu_Help_Videos_DataFillTool, Me._helpVideosItem, Me._helpVideosDataWindowItem, Me._helpVideosGettingStartedItem, Me._helpVideosAllItem, Me._helpGettingStartedWindowItem, Me._helpVideosRenamingColumnsItem, Me._helpVideosColumnLabelsItem, Me._helpVideosDataTypeFormatItem, Me._helpVideosValueLabelsItem, Me._helpVideosValueOrderItem, Me._helpVideosTransformationsItem, Me._helpVideosFiltersItem, Me._helpVideosDataFillToolItem})
+        Me.Menu_Help.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.helpUpdaterItem, Me.Menu_Help_SpreadsheetHelp, Me.Menu_Help_MoreHelp, Me.helpSeparator51, Me.Menu_Help_LicenseKey, Me.Menu_Help_Citation, Me.helpContactUsItem, Me.helpSeparator11, Me.Menu_Help_Support, Me.Menu_Help_Updates, Me.Menu_Help_PurchaseInfo, Me.helpSeparator12, Me.Menu_Help_About, Me.helpSeparator57, Me.helpSeparator58, Me.helpImportItem, Me.helpExportItem, Me.helpTransformationsItem, Me.helpFiltersItem, Me.helpSeparator59, Me.Menu_Help_Databases, Me.Menu_Help_ContactUs, Me.Menu_Help_HelpUpdater, Me.Menu_Help_DemoVideo, Me.Menu_Help_FeaturesVideo, Me.Menu_Help_Videos_DataWindow, Me.Menu_Help_Videos_GettingStarted, Me.Menu_Help_Videos_AllVideos, Me.Menu_Help_GettingStartedWindow, Me.Menu_Help_Videos_RenamingColumns, Me.Menu_Help_Videos_ColumnLabels, Me.Menu_Help_Videos_DataTypeFormat, Me.Menu_Help_Videos_ValueLabels, Me.Menu_Help_Videos_ValueOrder, Me.Menu_Help_Videos_Transformations, Me.Menu_Help_Videos_Filters, Me.Menu_Help_Videos_DataFillTool, Me._helpVideosItem, Me._helpVideosDataWindowItem, Me._helpVideosGettingStartedItem, Me._helpVideosAllItem, Me._helpGettingStartedWindowItem, Me._helpVideosRenamingColumnsItem, Me._helpVideosColumnLabelsItem, Me._helpVideosDataTypeFormatItem, Me._helpVideosValueLabelsItem, Me._helpVideosValueOrderItem, Me._helpVideosTransformationsItem, Me._helpVideosFiltersItem, Me._helpVideosDataFillToolItem, Me.Menu_Help_SeeExamples})
         Me.Menu_Help.Name = "Menu_Help"
         '
         'Menu_Help_SpreadsheetHelp
@@ -2674,6 +2703,7 @@ Partial Class GrdFrm
         '
         'Menu_Edit_Paste
         '
+        Me.Menu_Edit_Paste.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Edit_Paste_PasteSpecial})
         Me.Menu_Edit_Paste.Name = "Menu_Edit_Paste"
         '
         'Menu_Edit_PasteRotated
@@ -2991,6 +3021,7 @@ Partial Class GrdFrm
         '
         'Menu_File_SaveAs
         '
+        Me.Menu_File_SaveAs.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_SaveAs_ExistingSession})
         Me.Menu_File_SaveAs.Name = "Menu_File_SaveAs"
         '
         'Menu_File_Export
@@ -3342,7 +3373,7 @@ Partial Class GrdFrm
         '
         'Menu_Window
         '
-        Me.Menu_Window.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.windowMenu, Me.Menu_Window_PASSHome, Me.Menu_Window_Output, Me.Menu_Window_OutputGallery, Me.Menu_Window_Spreadsheet, Me.Menu_Window_Separator2, Me.Menu_Window_OutputSaved1, Me.Menu_Window_OutputSaved2, Me.Menu_Window_OutputSaved3, Me.Menu_Window_OutputSaved4, Me.Menu_Window_OutputSaved5, Me.Menu_Window_Favorites, Me.Menu_Window_Recent, Me.Menu_Window_Separator, Me.Menu_Window_Last1, Me.Menu_Window_Last2, Me.Menu_Window_Last3, Me.Menu_Window_Last4, Me.Menu_Window_Last5, Me.Menu_Window_Last6})
+        Me.Menu_Window.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.windowMenu, Me.Menu_Window_PASSHome, Me.Menu_Window_Output, Me.Menu_Window_OutputGallery, Me.Menu_Window_Spreadsheet, Me.Menu_Window_Separator2, Me.Menu_Window_OutputSaved1, Me.Menu_Window_OutputSaved2, Me.Menu_Window_OutputSaved3, Me.Menu_Window_OutputSaved4, Me.Menu_Window_OutputSaved5, Me.Menu_Window_Favorites, Me.Menu_Window_Recent, Me.Menu_Window_Separator, Me.Menu_Window_Last1, Me.Menu_Window_Last2, Me.Menu_Window_Last3, Me.Menu_Window_Last4, Me.Menu_Window_Last5, Me.Menu_Window_Last6, Me.Menu_Window_Window_Window_Forget})
         Me.Menu_Window.Name = "Menu_Window"
         '
         'Menu_Window_OutputSaved3
@@ -4551,7 +4582,7 @@ Partial Class GrdFrm
         '
         'Menu_File
         '
-        Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.fileDescriptionItem, Me.fileExportAccessItem, Me.Menu_File_New, Me.Menu_File_Open, Me.Menu_File_Save, Me.Menu_File_Last1, Me.fileRecentMenu, Me.fileSaveSubsetItem, Me.fileSeparator62, Me.fileExportSubsetMenu, Me.Menu_File_Merge, Me.Menu_File_Separator, Me._MnuFile_7, Me.Menu_File_PrinterSetup, Me.Menu_File_PrintSetup, Me.Menu_File_Print, Me.Menu_File_SaveAs, Me.Menu_File_Export, Me._MnuFile_15, Me.Menu_File_Exit, Me.Menu_File_Last2, Me.Menu_File_Last3, Me.Menu_File_Last4, Me.Menu_File_Last5, Me.Menu_File_Last6, Me.Menu_File_Last7, Me.Menu_File_Last8, Me._MnuFile_3, Me.Menu_File_OpenOther, Me.Menu_File_Options, Me.Menu_File_SaveSubset, Me.Menu_File_ExportSubset, Me.Menu_File_Recent, Me.Menu_File_Description, Me.Menu_File_OpenExample, Me.fileOpenOtherS0Item, Me.fileOpenOtherS0zItem, Me.fileExportS0Item, Me.fileExportS0zItem, Me.fileExportAccess97Item, Me.fileExportExcel97Item, Me.fileExportExcelItem, Me.fileExportCsvItem, Me.fileExportDelimitedItem, Me.fileExportFixedItem, Me.fileExportOtherItem, Me.fileOptionsItem})
+        Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.fileDescriptionItem, Me.fileExportAccessItem, Me.Menu_File_New, Me.Menu_File_Open, Me.Menu_File_Save, Me.Menu_File_Last1, Me.fileRecentMenu, Me.fileSaveSubsetItem, Me.fileSeparator62, Me.fileExportSubsetMenu, Me.Menu_File_Merge, Me.Menu_File_Separator, Me._MnuFile_7, Me.Menu_File_PrinterSetup, Me.Menu_File_PrintSetup, Me.Menu_File_Print, Me.Menu_File_SaveAs, Me.Menu_File_Export, Me._MnuFile_15, Me.Menu_File_Exit, Me.Menu_File_Last2, Me.Menu_File_Last3, Me.Menu_File_Last4, Me.Menu_File_Last5, Me.Menu_File_Last6, Me.Menu_File_Last7, Me.Menu_File_Last8, Me._MnuFile_3, Me.Menu_File_OpenOther, Me.Menu_File_Options, Me.Menu_File_SaveSubset, Me.Menu_File_ExportSubset, Me.Menu_File_Recent, Me.Menu_File_Description, Me.Menu_File_OpenExample, Me.fileOpenOtherS0Item, Me.fileOpenOtherS0zItem, Me.fileExportS0Item, Me.fileExportS0zItem, Me.fileExportAccess97Item, Me.fileExportExcel97Item, Me.fileExportExcelItem, Me.fileExportCsvItem, Me.fileExportDelimitedItem, Me.fileExportFixedItem, Me.fileExportOtherItem, Me.fileOptionsItem, Me.Menu_Files_MoveTo})
         Me.Menu_File.Name = "Menu_File"
         '
         'Menu_File_OpenExample

@@ -9,6 +9,16 @@ Partial Public NotInheritable Class OutputFrm
     Public WithEvents Procs_First As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Procs_Favorites As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Procs_Recent As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Menu_File_Open_SavedSessions As ToolStripMenuItem
+    Public WithEvents Menu_File_SaveAs_ExistingSession As ToolStripMenuItem
+    Public WithEvents Menu_Files_MoveTo As ToolStripMenuItem
+    Public WithEvents Menu_Edit_Paste_PasteSpecial As ToolStripMenuItem
+    Public WithEvents Menu_Data_SortMySheet As ToolStripMenuItem
+    Public WithEvents Menu_Window_Window_Window_Forget As ToolStripMenuItem
+    Public WithEvents Menu_Help_SeeExamples As ToolStripMenuItem
+    Public WithEvents Window_Output As ToolStripMenuItem
+    Public WithEvents Window_Gallery As ToolStripMenuItem
+    Public WithEvents DataSheet As ToolStripMenuItem
     Friend WithEvents Menu_File_Save As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Menu_File_SaveAs As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Menu_File_Export As System.Windows.Forms.ToolStripMenuItem
@@ -359,6 +369,26 @@ Partial Public NotInheritable Class OutputFrm
         Me.Procs_Favorites.Name = "Procs_Favorites"
         Me.Procs_Recent = New System.Windows.Forms.ToolStripMenuItem()
         Me.Procs_Recent.Name = "Procs_Recent"
+        Me.Menu_File_Open_SavedSessions = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_File_Open_SavedSessions.Name = "Menu_File_Open_SavedSessions"
+        Me.Menu_File_SaveAs_ExistingSession = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_File_SaveAs_ExistingSession.Name = "Menu_File_SaveAs_ExistingSession"
+        Me.Menu_Files_MoveTo = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Files_MoveTo.Name = "Menu_Files_MoveTo"
+        Me.Menu_Edit_Paste_PasteSpecial = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Edit_Paste_PasteSpecial.Name = "Menu_Edit_Paste_PasteSpecial"
+        Me.Menu_Data_SortMySheet = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Data_SortMySheet.Name = "Menu_Data_SortMySheet"
+        Me.Menu_Window_Window_Window_Forget = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Window_Window_Window_Forget.Name = "Menu_Window_Window_Window_Forget"
+        Me.Menu_Help_SeeExamples = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Help_SeeExamples.Name = "Menu_Help_SeeExamples"
+        Me.Window_Output = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Window_Output.Name = "Window_Output"
+        Me.Window_Gallery = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Window_Gallery.Name = "Window_Gallery"
+        Me.DataSheet = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DataSheet.Name = "DataSheet"
         Me._components = New System.ComponentModel.Container()
         Me.MainMenu = New System.Windows.Forms.MenuStrip()
         Me.RecentFilesMenu = New System.Windows.Forms.ToolStripMenuItem()
@@ -1283,7 +1313,7 @@ Partial Public NotInheritable Class OutputFrm
         '
         'Menu_Help
         '
-        Me.Menu_Help.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Help_OutputHelp, Me.Menu_Help_MoreHelp, Me.Menu_Help_Support, Me.Menu_Help_Citation, Me.Menu_Help_About, Me.Menu_Help_LicenseKey, Me.Menu_Help_Updates, Me.Menu_Help_PurchaseInfo, Me.menuHelpContactUs, Me.Menu_Help_DemoVideo, Me.Menu_Help_FeaturesVideo, Me.menuHelpVideosOutputWindow, Me.menuHelpVideosGettingStarted, Me.menuHelpVideosAllVideos, Me.menuHelpGettingStartedWindow, Me.Menu_Help_ContactUs, Me.Menu_Help_Videos_OutputWindow, Me.Menu_Help_Videos_GettingStarted, Me.Menu_Help_Videos_AllVideos, Me.Menu_Help_GettingStartedWindow})
+        Me.Menu_Help.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Help_OutputHelp, Me.Menu_Help_MoreHelp, Me.Menu_Help_Support, Me.Menu_Help_Citation, Me.Menu_Help_About, Me.Menu_Help_LicenseKey, Me.Menu_Help_Updates, Me.Menu_Help_PurchaseInfo, Me.menuHelpContactUs, Me.Menu_Help_DemoVideo, Me.Menu_Help_FeaturesVideo, Me.menuHelpVideosOutputWindow, Me.menuHelpVideosGettingStarted, Me.menuHelpVideosAllVideos, Me.menuHelpGettingStartedWindow, Me.Menu_Help_ContactUs, Me.Menu_Help_Videos_OutputWindow, Me.Menu_Help_Videos_GettingStarted, Me.Menu_Help_Videos_AllVideos, Me.Menu_Help_GettingStartedWindow, Me.Menu_Help_SeeExamples})
         Me.Menu_Help.Name = "Menu_Help"
         '
         'Menu_Help_OutputHelp
@@ -1818,7 +1848,7 @@ Partial Public NotInheritable Class OutputFrm
         '
         'Menu_File
         '
-        Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.menuFileOutputToGallery, Me.menuFileAutoAddToGallery, Me.menuFileClear, Me.menuFileCloseWindow, Me.menuFileNewWindow, Me.menuFilePageSetup, Me.menuFileCreatePageBreaks, Me.Menu_File_Save, Me.Menu_File_SaveAs, Me.Menu_File_Export, Me.Menu_File_OutputOptions, Me.Menu_File_PrintPreview, Me.Menu_File_Print, Me.Menu_File_OpenInNewWindow, Me.Menu_File_Exit, Me.Menu_File_Recent, Me.Menu_File_Open, Me.Menu_File_OutputToGallery, Me.Menu_File_AutoAddToGallery, Me.Menu_File_Clear, Me.Menu_File_CloseWindow, Me.Menu_File_NewWindow, Me.Menu_File_PageSetup, Me.Menu_File_CreatePageBreaks, Me.menuFileOpenInNewWindow, Me.menuFileExit})
+        Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.menuFileOutputToGallery, Me.menuFileAutoAddToGallery, Me.menuFileClear, Me.menuFileCloseWindow, Me.menuFileNewWindow, Me.menuFilePageSetup, Me.menuFileCreatePageBreaks, Me.Menu_File_Save, Me.Menu_File_SaveAs, Me.Menu_File_Export, Me.Menu_File_OutputOptions, Me.Menu_File_PrintPreview, Me.Menu_File_Print, Me.Menu_File_OpenInNewWindow, Me.Menu_File_Exit, Me.Menu_File_Recent, Me.Menu_File_Open, Me.Menu_File_OutputToGallery, Me.Menu_File_AutoAddToGallery, Me.Menu_File_Clear, Me.Menu_File_CloseWindow, Me.Menu_File_NewWindow, Me.Menu_File_PageSetup, Me.Menu_File_CreatePageBreaks, Me.menuFileOpenInNewWindow, Me.menuFileExit, Me.Menu_Files_MoveTo})
         Me.Menu_File.Name = "Menu_File"
         '
         'Menu_File_Save
@@ -1827,6 +1857,7 @@ Partial Public NotInheritable Class OutputFrm
         '
         'Menu_File_SaveAs
         '
+        Me.Menu_File_SaveAs.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_SaveAs_ExistingSession})
         Me.Menu_File_SaveAs.Name = "Menu_File_SaveAs"
         '
         'Menu_File_Export
@@ -1880,6 +1911,7 @@ Partial Public NotInheritable Class OutputFrm
         '
         'Menu_Edit_Paste
         '
+        Me.Menu_Edit_Paste.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Edit_Paste_PasteSpecial})
         Me.Menu_Edit_Paste.Name = "Menu_Edit_Paste"
         '
         'menuItem9
@@ -2159,6 +2191,7 @@ Partial Public NotInheritable Class OutputFrm
         '
         'Menu_File_Open
         '
+        Me.Menu_File_Open.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_Open_SavedSessions})
         Me.Menu_File_Open.Name = "Menu_File_Open"
         '
         'OutputWindowButton
@@ -2311,7 +2344,7 @@ Partial Public NotInheritable Class OutputFrm
         '
         'Menu_Window
         '
-        Me.Menu_Window.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Window_PASSHome, Me.Menu_Window_Output, Me.Menu_Window_OutputGallery, Me.Menu_Window_Spreadsheet, Me.Menu_Window_Separator2, Me.Menu_Window_OutputSaved1, Me.Menu_Window_OutputSaved2, Me.Menu_Window_OutputSaved3, Me.Menu_Window_OutputSaved4, Me.Menu_Window_OutputSaved5, Me.Menu_Window_Favorites, Me.Menu_Window_Recent, Me.Menu_Window_Separator, Me.Menu_Window_Last1, Me.Menu_Window_Last2, Me.Menu_Window_Last3, Me.Menu_Window_Last4, Me.Menu_Window_Last5, Me.Menu_Window_Last6})
+        Me.Menu_Window.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Window_PASSHome, Me.Menu_Window_Output, Me.Menu_Window_OutputGallery, Me.Menu_Window_Spreadsheet, Me.Menu_Window_Separator2, Me.Menu_Window_OutputSaved1, Me.Menu_Window_OutputSaved2, Me.Menu_Window_OutputSaved3, Me.Menu_Window_OutputSaved4, Me.Menu_Window_OutputSaved5, Me.Menu_Window_Favorites, Me.Menu_Window_Recent, Me.Menu_Window_Separator, Me.Menu_Window_Last1, Me.Menu_Window_Last2, Me.Menu_Window_Last3, Me.Menu_Window_Last4, Me.Menu_Window_Last5, Me.Menu_Window_Last6, Me.Menu_Window_Window_Window_Forget})
         Me.Menu_Window.Name = "Menu_Window"
         '
         'ToolStripMenuItem5

@@ -7,6 +7,16 @@ Partial Public NotInheritable Class PanelFrm
     Public WithEvents Procs_First As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Procs_Favorites As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Procs_Recent As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Menu_File_Open_SavedSessions As ToolStripMenuItem
+    Public WithEvents Menu_File_SaveAs_ExistingSession As ToolStripMenuItem
+    Public WithEvents Menu_Files_MoveTo As ToolStripMenuItem
+    Public WithEvents Menu_Edit_Paste_PasteSpecial As ToolStripMenuItem
+    Public WithEvents Menu_Data_SortMySheet As ToolStripMenuItem
+    Public WithEvents Menu_Window_Window_Window_Forget As ToolStripMenuItem
+    Public WithEvents Menu_Help_SeeExamples As ToolStripMenuItem
+    Public WithEvents Window_Output As ToolStripMenuItem
+    Public WithEvents Window_Gallery As ToolStripMenuItem
+    Public WithEvents DataSheet As ToolStripMenuItem
     Public WithEvents Menu_Tools As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Menu_Tools_Calculators As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents P_072_ProbCalc As System.Windows.Forms.ToolStripMenuItem
@@ -289,6 +299,26 @@ Partial Public NotInheritable Class PanelFrm
         Me.Procs_Favorites.Name = "Procs_Favorites"
         Me.Procs_Recent = New System.Windows.Forms.ToolStripMenuItem()
         Me.Procs_Recent.Name = "Procs_Recent"
+        Me.Menu_File_Open_SavedSessions = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_File_Open_SavedSessions.Name = "Menu_File_Open_SavedSessions"
+        Me.Menu_File_SaveAs_ExistingSession = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_File_SaveAs_ExistingSession.Name = "Menu_File_SaveAs_ExistingSession"
+        Me.Menu_Files_MoveTo = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Files_MoveTo.Name = "Menu_Files_MoveTo"
+        Me.Menu_Edit_Paste_PasteSpecial = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Edit_Paste_PasteSpecial.Name = "Menu_Edit_Paste_PasteSpecial"
+        Me.Menu_Data_SortMySheet = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Data_SortMySheet.Name = "Menu_Data_SortMySheet"
+        Me.Menu_Window_Window_Window_Forget = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Window_Window_Window_Forget.Name = "Menu_Window_Window_Window_Forget"
+        Me.Menu_Help_SeeExamples = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Help_SeeExamples.Name = "Menu_Help_SeeExamples"
+        Me.Window_Output = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Window_Output.Name = "Window_Output"
+        Me.Window_Gallery = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Window_Gallery.Name = "Window_Gallery"
+        Me.DataSheet = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DataSheet.Name = "DataSheet"
         Me._components = New System.ComponentModel.Container()
         Me.separator17 = New System.Windows.Forms.ToolStripSeparator()
         Me.menuHelpVideosGettingStarted = New System.Windows.Forms.ToolStripMenuItem()
@@ -1337,7 +1367,7 @@ Partial Public NotInheritable Class PanelFrm
         '
         'Menu_Help
         '
-        Me.Menu_Help.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.menuHelpVideosGettingStarted, Me.menuHelpVideosAllVideos, Me.menuHelpGettingStartedWindow, Me.menuHelpVideosGraphicsIntroduction, Me.Menu_Help_Videos_ThisProcVideo, Me.Menu_Help_DemoVideo, Me.Menu_Help_FeaturesVideo, Me.menuHelpVideosPlotFillsColorsGradients, Me.menuHelpVideosPlotAxesGridLines, Me.menuHelpVideosPlotGroupsSymbols, Me.menuHelpVideosPlotLegends, Me.menuHelpVideosPlotTitlesLabels, Me.menuHelpGuideMe, Me.Menu_Help_ThisProc, Me.Menu_Help_About, Me.Menu_Help_Support, Me.Menu_Help_LicenseKey, Me.Menu_Help_LoadExample, Me.menuHelpMoreHelp, Me.Menu_Help_ProcWindow, Me.Menu_Help_Citation, Me.Menu_Help_Updates, Me.Menu_Help_PurchaseInfo, Me.menuHelpContactUs, Me.menuHelpVideosProcWindow, Me.Menu_Help_GuideMe, Me.Menu_Help_MoreHelp, Me.Menu_Help_ContactUs, Me.Menu_Help_Videos_ProcWindow, Me.Menu_Help_Videos_GettingStarted, Me.Menu_Help_Videos_AllVideos, Me.Menu_Help_GettingStartedWindow, Me.Menu_Help_Videos_GraphicsIntroduction, Me.Menu_Help_Videos_PlotFillsColorsGradients, Me.Menu_Help_Videos_PlotAxesGridLines, Me.Menu_Help_Videos_PlotGroupsSymbols, Me.Menu_Help_Videos_PlotLegends, Me.Menu_Help_Videos_PlotTitlesLabels})
+        Me.Menu_Help.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.menuHelpVideosGettingStarted, Me.menuHelpVideosAllVideos, Me.menuHelpGettingStartedWindow, Me.menuHelpVideosGraphicsIntroduction, Me.Menu_Help_Videos_ThisProcVideo, Me.Menu_Help_DemoVideo, Me.Menu_Help_FeaturesVideo, Me.menuHelpVideosPlotFillsColorsGradients, Me.menuHelpVideosPlotAxesGridLines, Me.menuHelpVideosPlotGroupsSymbols, Me.menuHelpVideosPlotLegends, Me.menuHelpVideosPlotTitlesLabels, Me.menuHelpGuideMe, Me.Menu_Help_ThisProc, Me.Menu_Help_About, Me.Menu_Help_Support, Me.Menu_Help_LicenseKey, Me.Menu_Help_LoadExample, Me.menuHelpMoreHelp, Me.Menu_Help_ProcWindow, Me.Menu_Help_Citation, Me.Menu_Help_Updates, Me.Menu_Help_PurchaseInfo, Me.menuHelpContactUs, Me.menuHelpVideosProcWindow, Me.Menu_Help_GuideMe, Me.Menu_Help_MoreHelp, Me.Menu_Help_ContactUs, Me.Menu_Help_Videos_ProcWindow, Me.Menu_Help_Videos_GettingStarted, Me.Menu_Help_Videos_AllVideos, Me.Menu_Help_GettingStartedWindow, Me.Menu_Help_Videos_GraphicsIntroduction, Me.Menu_Help_Videos_PlotFillsColorsGradients, Me.Menu_Help_Videos_PlotAxesGridLines, Me.Menu_Help_Videos_PlotGroupsSymbols, Me.Menu_Help_Videos_PlotLegends, Me.Menu_Help_Videos_PlotTitlesLabels, Me.Menu_Help_SeeExamples})
         Me.Menu_Help.Name = "Menu_Help"
         '
         'Menu_Help_ThisProc
@@ -1747,7 +1777,7 @@ Partial Public NotInheritable Class PanelFrm
         '
         'Menu_File
         '
-        Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_New, Me.Menu_File_Open, Me.Menu_File_Close, Me.Menu_File_SaveSettingsToFile, Me.Menu_File_Exit, Me.Menu_File_LoadExample, Me.Menu_File_Options, Me.Menu_File_AutoSaveSettings, Me.Menu_File_Recent})
+        Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_New, Me.Menu_File_Open, Me.Menu_File_Close, Me.Menu_File_SaveSettingsToFile, Me.Menu_File_Exit, Me.Menu_File_LoadExample, Me.Menu_File_Options, Me.Menu_File_AutoSaveSettings, Me.Menu_File_Recent, Me.Menu_File_SaveAs_ExistingSession, Me.Menu_Files_MoveTo})
         Me.Menu_File.Name = "Menu_File"
         '
         'Menu_File_New
@@ -1756,6 +1786,7 @@ Partial Public NotInheritable Class PanelFrm
         '
         'Menu_File_Open
         '
+        Me.Menu_File_Open.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_Open_SavedSessions})
         Me.Menu_File_Open.Name = "Menu_File_Open"
         '
         'Menu_File_Close
@@ -2012,7 +2043,7 @@ Partial Public NotInheritable Class PanelFrm
         '
         'Menu_Window
         '
-        Me.Menu_Window.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Window_PASSHome, Me.Menu_Window_Output, Me.Menu_Window_OutputGallery, Me.Menu_Window_Spreadsheet, Me.Menu_Window_Separator2, Me.Menu_Window_OutputSaved1, Me.Menu_Window_OutputSaved2, Me.Menu_Window_OutputSaved3, Me.Menu_Window_OutputSaved4, Me.Menu_Window_OutputSaved5, Me.Menu_Window_Favorites, Me.Menu_Window_Recent, Me.Menu_Window_Separator, Me.Menu_Window_Last1, Me.Menu_Window_Last2, Me.Menu_Window_Last3, Me.Menu_Window_Last4, Me.Menu_Window_Last5, Me.Menu_Window_Last6})
+        Me.Menu_Window.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Window_PASSHome, Me.Menu_Window_Output, Me.Menu_Window_OutputGallery, Me.Menu_Window_Spreadsheet, Me.Menu_Window_Separator2, Me.Menu_Window_OutputSaved1, Me.Menu_Window_OutputSaved2, Me.Menu_Window_OutputSaved3, Me.Menu_Window_OutputSaved4, Me.Menu_Window_OutputSaved5, Me.Menu_Window_Favorites, Me.Menu_Window_Recent, Me.Menu_Window_Separator, Me.Menu_Window_Last1, Me.Menu_Window_Last2, Me.Menu_Window_Last3, Me.Menu_Window_Last4, Me.Menu_Window_Last5, Me.Menu_Window_Last6, Me.Menu_Window_Window_Window_Forget})
         Me.Menu_Window.Name = "Menu_Window"
         '
         'ToolStripMenuItem5
@@ -2418,7 +2449,7 @@ Partial Public NotInheritable Class PanelFrm
         '
         'Menu_Data
         '
-        Me.Menu_Data.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Data_Filter, Me.Menu_Data_GroupBy})
+        Me.Menu_Data.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Data_Filter, Me.Menu_Data_GroupBy, Me.Menu_Data_SortMySheet})
         Me.Menu_Data.Name = "Menu_Data"
         '
         'Menu_Data_Filter

@@ -9,6 +9,16 @@ Partial Class PasswordForm
     Public WithEvents Procs_First As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Procs_Favorites As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Procs_Recent As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Menu_File_Open_SavedSessions As ToolStripMenuItem
+    Public WithEvents Menu_File_SaveAs_ExistingSession As ToolStripMenuItem
+    Public WithEvents Menu_Files_MoveTo As ToolStripMenuItem
+    Public WithEvents Menu_Edit_Paste_PasteSpecial As ToolStripMenuItem
+    Public WithEvents Menu_Data_SortMySheet As ToolStripMenuItem
+    Public WithEvents Menu_Window_Window_Window_Forget As ToolStripMenuItem
+    Public WithEvents Menu_Help_SeeExamples As ToolStripMenuItem
+    Public WithEvents Window_Output As ToolStripMenuItem
+    Public WithEvents Window_Gallery As ToolStripMenuItem
+    Public WithEvents DataSheet As ToolStripMenuItem
     Friend WithEvents FavoritesMenuItem As ToolStripMenuItem
     Friend WithEvents WindowSeparator As ToolStripSeparator
     Friend WithEvents RecentSeparator As ToolStripSeparator
@@ -121,6 +131,26 @@ Partial Class PasswordForm
         Me.Procs_Favorites.Name = "Procs_Favorites"
         Me.Procs_Recent = New System.Windows.Forms.ToolStripMenuItem()
         Me.Procs_Recent.Name = "Procs_Recent"
+        Me.Menu_File_Open_SavedSessions = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_File_Open_SavedSessions.Name = "Menu_File_Open_SavedSessions"
+        Me.Menu_File_SaveAs_ExistingSession = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_File_SaveAs_ExistingSession.Name = "Menu_File_SaveAs_ExistingSession"
+        Me.Menu_Files_MoveTo = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Files_MoveTo.Name = "Menu_Files_MoveTo"
+        Me.Menu_Edit_Paste_PasteSpecial = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Edit_Paste_PasteSpecial.Name = "Menu_Edit_Paste_PasteSpecial"
+        Me.Menu_Data_SortMySheet = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Data_SortMySheet.Name = "Menu_Data_SortMySheet"
+        Me.Menu_Window_Window_Window_Forget = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Window_Window_Window_Forget.Name = "Menu_Window_Window_Window_Forget"
+        Me.Menu_Help_SeeExamples = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Help_SeeExamples.Name = "Menu_Help_SeeExamples"
+        Me.Window_Output = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Window_Output.Name = "Window_Output"
+        Me.Window_Gallery = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Window_Gallery.Name = "Window_Gallery"
+        Me.DataSheet = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DataSheet.Name = "DataSheet"
         Me.PanelContextMenu = New System.Windows.Forms.ContextMenuStrip()
         Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
@@ -200,6 +230,7 @@ Partial Class PasswordForm
         '
         'MenuStrip1
         '
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_Open_SavedSessions, Me.Menu_File_SaveAs_ExistingSession, Me.Menu_Files_MoveTo, Me.Menu_Edit_Paste_PasteSpecial, Me.Menu_Data_SortMySheet, Me.Menu_Window_Window_Window_Forget, Me.Menu_Help_SeeExamples})
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Location = New System.Drawing.Point(10, 10)
         Me.Controls.Add(Me.MenuStrip1)
