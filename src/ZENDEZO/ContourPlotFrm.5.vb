@@ -207,7 +207,7 @@ Partial Public NotInheritable Class ContourPlotFrm
 
     Private Sub OnInformationClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Shown
 
-        _focusButton.Focus()
+        _activeOrangeButton.Focus()
 
         AppHost.Forms.InformationFrm.ShowInformation(CType(PlotInput.SPL.GraphicsInitType, Enums._GraphicsInitType), Me)
 

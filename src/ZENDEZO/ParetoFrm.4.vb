@@ -165,7 +165,7 @@ Namespace ZENDEZO
         ''' </summary>
         Private Sub ShowInformation(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
 
-            Call _focusButton.Focus()
+            Call _orangeButton.Focus()
 
             Call AppHost.Forms.InformationFrm.ShowInformation(CType(BoxPlot.SPL.GraphicsInitType, Enums._GraphicsInitType), Me)
 
