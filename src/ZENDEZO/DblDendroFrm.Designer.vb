@@ -328,7 +328,7 @@ Partial Class DblDendroFrm
     Friend WithEvents PanelSlot34 As RenlevoControls.PanelNC
     Friend WithEvents PanelSlot35 As RenlevoControls.PanelNC
     Friend WithEvents PanelSlot54 As RenlevoControls.PanelNC
-    Friend WithEvents PreviewPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents PreviewPictureBox As RenlevoControls.PictureBoxNC
     Friend WithEvents PreviousButton As RenlevoControls.ButtonNC
     Friend WithEvents RadioButton02 As RenlevoControls.RadioButtonNC
     Friend WithEvents RadioButton03 As RenlevoControls.RadioButtonNC
@@ -2353,7 +2353,7 @@ Partial Class DblDendroFrm
         Me.PanelSlot34 = New RenlevoControls.PanelNC()
         Me.PanelSlot35 = New RenlevoControls.PanelNC()
         Me.PanelSlot54 = New RenlevoControls.PanelNC()
-        Me.PreviewPictureBox = New System.Windows.Forms.PictureBox()
+        Me.PreviewPictureBox = New RenlevoControls.PictureBoxNC()
         Me.PreviousButton = New RenlevoControls.ButtonNC()
         Me.RadioButton02 = New RenlevoControls.RadioButtonNC()
         Me.RadioButton03 = New RenlevoControls.RadioButtonNC()
