@@ -535,9 +535,9 @@ Partial Public NotInheritable Class GrdFrm
     ''' WithEvents fields are properties in VB. Assigning a new instance moves every Handles-bound
     ''' handler from the old object to the new one, and assigning Nothing detaches them all.
     ''' </summary>
-    Friend WithEvents RecentList As System.Windows.Forms.ContextMenuStrip = New System.Windows.Forms.ContextMenuStrip()
-    Friend WithEvents FavoritesList As System.Windows.Forms.ContextMenuStrip = New System.Windows.Forms.ContextMenuStrip()
-    Friend WithEvents CurrentsList As System.Windows.Forms.ContextMenuStrip = New System.Windows.Forms.ContextMenuStrip()
+    Public WithEvents RecentList As System.Windows.Forms.ContextMenuStrip = New System.Windows.Forms.ContextMenuStrip()
+    Public WithEvents FavoritesList As System.Windows.Forms.ContextMenuStrip = New System.Windows.Forms.ContextMenuStrip()
+    Public WithEvents CurrentsList As System.Windows.Forms.ContextMenuStrip = New System.Windows.Forms.ContextMenuStrip()
 
     ''' <summary>
     ''' Delegate equality compares target and method. RemoveHandler therefore detaches using either
