@@ -1,0 +1,61 @@
+''' <summary>
+''' The descriptive statistics (procedure 24, PanelLoader2): a column typed into the data window,
+''' the procedure window's panel pointing at it, and the report window showing the column's count,
+''' mean, median, standard deviation, interquartile range, minimum and maximum.
+''' </summary>
+Public Class ModelFitTests
+
+    <Fact>
+    Public Sub DescriptiveStatisticsReportCountMeanMedianSpreadAndRange()
+        ' The column holds 2, 4, 4, 4, 5, 5, 7, 9: n = 8, mean 40 / 8 = 5. The squared deviations
+        ' are 9 + 1 + 1 + 1 + 0 + 0 + 4 + 16 = 32, so the standard deviation is
+        ' Sqrt(32 / 7) = 2.1381. Percentiles sit at p * (n + 1) in the sorted values: the median at
+        ' 4.5, halfway between 4 and 5, so 4.5; the quartiles at 2.25 (between 4 and 4: 4) and 6.75
+        ' (5 + 0.75 * (7 - 5) = 6.5), so the interquartile range is 2.5. Minimum 2, maximum 9.
+        ' What the start sets: the data window's columns and sheets, the message table's size, the
+        ' precision exponent of the options window and the report font.
+        GlobalSettings.FirstRowIndex = 10
+        ReDim GlobalSettings.UpdateMessages(1000)
+        GlobalSettings.PlotTop = -12
+        GlobalSettings.PlotRatio = 10 ^ GlobalSettings.PlotTop
+        GlobalSettings.CurrentTextLine.Font.FontName = System.Drawing.SystemFonts.DefaultFont.Name
+        GlobalSettings.CurrentTextLine.Font.Size = 10
+        Dim grid As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
+        grid.WorkBooks_Init()
+        Dim values() As Double = {2, 4, 4, 4, 5, 5, 7, 9}
+        For row As Integer = 0 To 7
+            grid.Sheet.SetValue(row, 0, values(row))
+        Next
+        ' The report windows as AutoReportModule.InitializeOutputFrames makes them, not shown.
+        GlobalSettings.LastOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opStandardPrint, 0)
+        GlobalSettings.ActiveOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opGenerateOutput, 0)
+        GlobalSettings.IsProbabilityCalculated = True
+
+        ' The slots procedure 24's panel (ControlLayoutBuilder.BuildDialogPage, Case 24) fills and
+        ' its entry reads: column 1, no transformation, no break variables, the descriptive
+        ' statistics table alone, the first (general) entry of each number format list.
+        Dim panel As New ZENDEZO.PanelFrm
+        ReDim panel.PanelObjects(98)
+        For slot As Integer = 0 To 98
+            ReDim panel.PanelObjects(slot).V(0)
+            panel.PanelObjects(slot).V(0) = 0
+        Next
+        panel.PanelObjects(1).V(0) = "1"
+        For slot As Integer = 4 To 8
+            panel.PanelObjects(slot).V(0) = ""
+        Next
+        panel.PanelObjects(15).V(0) = 1
+        panel.PanelObjects(16).V(0) = 1
+
+        Dim procId As Integer = 24
+        Dim newProc As New PanelLoader2
+        newProc.LoadPanelData(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        ' The cells of the row stand side by side, as the variable's name and the separators are
+        ' blank: 8, 5, 4.5, 2.1380899352994 (fifteen digits), 2.5, 2 and 9.
+        Assert.Contains("854.52.13808993529942.529", report)
+    End Sub
+
+End Class
