@@ -58,4 +58,56 @@ Public Class ModelFitTests
         Assert.Contains("854.52.13808993529942.529", report)
     End Sub
 
+    <Fact>
+    Public Sub BreakVariableSplitsTheDescriptiveStatisticsIntoOneRowAGroup()
+        ' Column 1 holds 1, 4, 2, 6, 3, 8, 10 and the break column 2 puts them in group 1 (1, 2, 3)
+        ' and group 2 (4, 6, 8, 10), rows mixed. Group 1: n 3, mean 2, median at 0.5 * 4 = 2: 2,
+        ' standard deviation Sqrt(2 / 2) = 1, quartiles at 1 and 3: 1 and 3, so IQR 2, range 1 to 3.
+        ' Group 2: n 4, mean 7, median at 2.5: 6 + 0.5 * 2 = 7, standard deviation
+        ' Sqrt(20 / 3) = 2.58198889747161, quartiles at 1.25 (4.5) and 3.75 (9.5), so IQR 5, range
+        ' 4 to 10.
+        GlobalSettings.FirstRowIndex = 10
+        ReDim GlobalSettings.UpdateMessages(1000)
+        GlobalSettings.PlotTop = -12
+        GlobalSettings.PlotRatio = 10 ^ GlobalSettings.PlotTop
+        GlobalSettings.CurrentTextLine.Font.FontName = System.Drawing.SystemFonts.DefaultFont.Name
+        GlobalSettings.CurrentTextLine.Font.Size = 10
+        Dim grid As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
+        grid.WorkBooks_Init()
+        Dim values() As Double = {1, 4, 2, 6, 3, 8, 10}
+        Dim groups() As Double = {1, 2, 1, 2, 1, 2, 2}
+        For row As Integer = 0 To 6
+            grid.Sheet.SetValue(row, 0, values(row))
+            grid.Sheet.SetValue(row, 1, groups(row))
+        Next
+        GlobalSettings.LastOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opStandardPrint, 0)
+        GlobalSettings.ActiveOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opGenerateOutput, 0)
+        GlobalSettings.IsProbabilityCalculated = True
+
+        ' As above, with column 2 in the first break slot.
+        Dim panel As New ZENDEZO.PanelFrm
+        ReDim panel.PanelObjects(98)
+        For slot As Integer = 0 To 98
+            ReDim panel.PanelObjects(slot).V(0)
+            panel.PanelObjects(slot).V(0) = 0
+        Next
+        panel.PanelObjects(1).V(0) = "1"
+        For slot As Integer = 4 To 8
+            panel.PanelObjects(slot).V(0) = ""
+        Next
+        panel.PanelObjects(4).V(0) = "2"
+        panel.PanelObjects(15).V(0) = 1
+        panel.PanelObjects(16).V(0) = 1
+
+        Dim procId As Integer = 24
+        Dim newProc As New PanelLoader2
+        newProc.LoadPanelData(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        ' Each row opens with its group's value, then its cells side by side as above.
+        Assert.Contains("13221213", report)
+        Assert.Contains("24772.581988897471615410", report)
+    End Sub
+
 End Class
