@@ -22,6 +22,8 @@ Public Class ModelFitTests
         GlobalSettings.CurrentTextLine.Font.Size = 10
         Dim grid As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
         grid.WorkBooks_Init()
+        ' A blank sheet, as a new data file opens: other tests type into the same window.
+        grid.Sheet.ClearRange(0, 0, grid.Sheet.RowCount, grid.Sheet.ColumnCount, True)
         Dim values() As Double = {2, 4, 4, 4, 5, 5, 7, 9}
         For row As Integer = 0 To 7
             grid.Sheet.SetValue(row, 0, values(row))
@@ -74,6 +76,8 @@ Public Class ModelFitTests
         GlobalSettings.CurrentTextLine.Font.Size = 10
         Dim grid As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
         grid.WorkBooks_Init()
+        ' A blank sheet, as a new data file opens: other tests type into the same window.
+        grid.Sheet.ClearRange(0, 0, grid.Sheet.RowCount, grid.Sheet.ColumnCount, True)
         Dim values() As Double = {1, 4, 2, 6, 3, 8, 10}
         Dim groups() As Double = {1, 2, 1, 2, 1, 2, 2}
         For row As Integer = 0 To 6
