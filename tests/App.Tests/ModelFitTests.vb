@@ -1,7 +1,8 @@
 ''' <summary>
 ''' The descriptive statistics (procedure 24, PanelLoader2): a column typed into the data window,
-''' the procedure window's panel pointing at it, and the report window showing the column's count,
-''' mean, median, standard deviation, interquartile range, minimum and maximum.
+''' the procedure window's panel pointing at it, and the report window showing the column's count
+''' of values (a blank cell left out), mean, median, standard deviation, interquartile range,
+''' minimum and maximum, for the whole column and for each group of a break column.
 ''' </summary>
 Public Class ModelFitTests
 
@@ -24,9 +25,10 @@ Public Class ModelFitTests
         grid.WorkBooks_Init()
         ' A blank sheet, as a new data file opens: other tests type into the same window.
         grid.Sheet.ClearRange(0, 0, grid.Sheet.RowCount, grid.Sheet.ColumnCount, True)
+        ' Row 4 is left blank: a missing value, which the statistics skip.
         Dim values() As Double = {2, 4, 4, 4, 5, 5, 7, 9}
         For row As Integer = 0 To 7
-            grid.Sheet.SetValue(row, 0, values(row))
+            grid.Sheet.SetValue(If(row < 3, row, row + 1), 0, values(row))
         Next
         ' The report windows as AutoReportModule.InitializeOutputFrames makes them, not shown.
         GlobalSettings.LastOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opStandardPrint, 0)
