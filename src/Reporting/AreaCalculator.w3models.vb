@@ -8,24 +8,9 @@ Namespace Reporting
         ''' leaves its message in ErrorText for the caller.
         ''' </summary>
         Private Sub SummarizeNullModel()
-            Dim nullModel As RegressionMatrices.MLSubModelType = _subModel.Clone()
-            Dim kept As Integer = 0
-            ReDim nullModel.IXD(PrimaryCell.Model.NumXs)
-            If PrimaryCell.Model.Intercept = 1 Then
-                For column As Integer = 1 To PrimaryCell.Model.NumXs
-                    If PrimaryCell.Model.df(column).Term = 1 Then
-                        kept += 1
-                        nullModel.IXD(kept) = column
-                    End If
-                Next column
-            End If
-            nullModel.NumActiveXs = kept
-            nullModel.SavePred = 0
-            nullModel.SaveHessian = 0
-            nullModel.SaveBeta = 0
-            ModelFitting.FitConditionalLogistic(ObservedValues, PrimaryCell, nullModel, Panel)
-            If Len(PrimaryCell.ErrorText) > 0 Then Exit Sub
-            PrimaryCell.LogLikeNull = nullModel.LogLike
+            Dim nullLogLike As Double = ModelFitting.FitInterceptOnlyModel(ObservedValues, PrimaryCell, _subModel, Panel)
+        If Len(PrimaryCell.ErrorText) > 0 Then Exit Sub
+            PrimaryCell.LogLikeNull = nullLogLike
             If PrimaryCell.LogLike > PrimaryCell.LogLikeNull Then
                 PrimaryCell.PseudoRSquared = Math.Abs(PrimaryCell.LogLikeNull - PrimaryCell.LogLike) / Math.Abs(PrimaryCell.LogLikeSat - PrimaryCell.LogLikeNull)
             Else

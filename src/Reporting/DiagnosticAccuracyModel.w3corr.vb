@@ -62,24 +62,9 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
     ''' after the full fit.
     ''' </summary>
     Private Sub ComputeModelSummary()
-        Dim nullModel As RegressionMatrices.MLSubModelType = CType(_subModel.Clone(), RegressionMatrices.MLSubModelType)
-        Dim kept As Integer = 0
-        ReDim nullModel.IXD(PrimaryCurve.Model.NumXs)
-        If PrimaryCurve.Model.Intercept = 1 Then
-            For column As Integer = 1 To PrimaryCurve.Model.NumXs
-                If PrimaryCurve.Model.df(column).Term = 1 Then
-                    kept += 1
-                    nullModel.IXD(kept) = column
-                End If
-            Next column
-        End If
-        nullModel.NumActiveXs = kept
-        nullModel.SavePred = 0
-        nullModel.SaveHessian = 0
-        nullModel.SaveBeta = 0
-        ModelFitting.FitConditionalLogistic(ObservationTypesAlt, PrimaryCurve, nullModel, OwnerPanel)
+        Dim nullLogLike As Double = ModelFitting.FitInterceptOnlyModel(ObservationTypesAlt, PrimaryCurve, _subModel, OwnerPanel)
         If Len(PrimaryCurve.ErrorMessage) > 0 Then Exit Sub
-        PrimaryCurve.LLMin = nullModel.LogLike
+        PrimaryCurve.LLMin = nullLogLike
         If PrimaryCurve.LogLike > PrimaryCurve.LLMin Then
             PrimaryCurve.LastNormGrad = Math.Abs(PrimaryCurve.LLMin - PrimaryCurve.LogLike) / Math.Abs(PrimaryCurve.LLSat - PrimaryCurve.LLMin)
         Else
