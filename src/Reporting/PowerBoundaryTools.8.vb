@@ -23,6 +23,7 @@ Partial Module PowerBoundaryTools
         SpendingFn.TestDirection = TestDirection
         SpendingFn.ErrorLevel = SpecialFunctions.ToDouble2(ErrorLevelPanel.V(0))
         ReDim SpendingFn.FuncCustom(VarCount), SpendingFn.ZsEntered(VarCount)
+        AllocateSpendingArrays(VarCount, SpendingFn)
         If BoundarySpec = 0 AndAlso SpendingFn.FuncID = 7 Then
             BoundZInit = Trim(CStr(Zs.V(0)))
             If BoundZInit > "" Then

@@ -306,7 +306,7 @@ Partial Public NotInheritable Class OutputFrm
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
 
     Friend Function GetTargetTree() As System.Windows.Forms.TreeView
-        Return TargetTree
+        Return TreeView1
     End Function
     Friend Function GetTreeView() As System.Windows.Forms.TreeView
         Return TreeView1

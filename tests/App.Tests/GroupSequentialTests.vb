@@ -1,0 +1,76 @@
+''' <summary>
+''' The group-sequential design of one mean with a known sigma (procedure 517, GSOneMeanZ, as
+''' PanelFrm dispatches it): the procedure window's panel giving two equally spaced looks, the
+''' O'Brien-Fleming-type spending function, a one-sided alpha, the means, sigma and sample size,
+''' and the report window showing each look's efficacy boundary and the alpha spent at it.
+''' </summary>
+Public Class GroupSequentialTests
+
+    <Fact>
+    Public Sub OneMeanDesignReportsOBrienFlemingBoundaries()
+        ' Lan-DeMets O'Brien-Fleming-type spending, one-sided alpha 0.025, looks at t = 0.5 and 1:
+        ' alpha(t) = 2 - 2 Phi(z(0.0125) / Sqrt(t)); z(0.0125) = 2.241403, / Sqrt(0.5) = 3.169822,
+        ' so alpha(0.5) = 2 * 0.00076266 = 0.0015253 (6.10 % of alpha) and the first boundary is
+        ' z = Phi^-1(1 - 0.0015253) = 2.9626. The second spends the remaining 0.0234747 given the
+        ' first, with the looks' z values correlated Sqrt(0.5): 1.9686, as published for this
+        ' design (Lan and DeMets 1983; gsDesign's sfLDOF with k = 2, test.type = 1: 2.9626, 1.9686).
+        ' What the start sets: the data window's sheets, the message table's size, the precision
+        ' exponent of the options window and the report font. The data columns named in the panel
+        ' are empty, so the report is the design alone.
+        GlobalSettings.FirstRowIndex = 10
+        ReDim GlobalSettings.UpdateMessages(1000)
+        GlobalSettings.PlotTop = -12
+        GlobalSettings.PlotRatio = 10 ^ GlobalSettings.PlotTop
+        GlobalSettings.CurrentTextLine.Font.FontName = System.Drawing.SystemFonts.DefaultFont.Name
+        GlobalSettings.CurrentTextLine.Font.Size = 10
+        Dim grid As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
+        grid.WorkBooks_Init()
+        ' The report windows as AutoReportModule.InitializeOutputFrames makes them, not shown, and
+        ' the run marked so that RestoreOutputView leaves the window hidden.
+        GlobalSettings.LastOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opStandardPrint, 0)
+        GlobalSettings.ActiveOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opGenerateOutput, 0)
+        GlobalSettings.IsProbabilityCalculated = True
+
+        ' No layout case builds panel 517; the slots are those its entry reads: data column 1 by
+        ' stage column 2, 2 looks (54), design 1 (41 = 0) with the upper alternative (64 = 1),
+        ' spending function 1 (85), alpha (70) and beta (71), mean 1 against 0 (69, 74), sigma 1
+        ' (114), N 100 (116), equal spacing (6 = 0); the text slots empty.
+        Dim panel As New ZENDEZO.PanelFrm
+        ReDim panel.PanelObjects(330)
+        For slot As Integer = 0 To 330
+            ReDim panel.PanelObjects(slot).V(0)
+            panel.PanelObjects(slot).V(0) = 0
+        Next
+        For Each textSlot As Integer In {5, 7, 8, 20, 58, 59, 60, 61, 316, 317, 318, 319}
+            panel.PanelObjects(textSlot).V(0) = ""
+        Next
+        panel.PanelObjects(63).V(0) = "1"
+        panel.PanelObjects(121).V(0) = "2"
+        panel.PanelObjects(54).V(0) = 2
+        panel.PanelObjects(64).V(0) = 1
+        panel.PanelObjects(85).V(0) = 1
+        panel.PanelObjects(70).V(0) = "0.025"
+        panel.PanelObjects(71).V(0) = "0.1"
+        panel.PanelObjects(69).V(0) = "1"
+        panel.PanelObjects(74).V(0) = "0"
+        panel.PanelObjects(114).V(0) = "1"
+        panel.PanelObjects(116).V(0) = "100"
+        panel.PanelObjects(142).V(0) = "95"
+        panel.PanelObjects(149).V(0) = "0.9"
+
+        Dim procId As Integer = 517
+        Dim newProc As New ZENDEZO.GSOneMeanZ
+        newProc.RunGroupSequentialAnalysis(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        ' The cells of a row stand side by side, as their separators are blank: look, boundary,
+        ' information fraction; then look, fraction, alpha spent at the look and so far. The values
+        ' stand unrounded (2.96258804..., 1.96857309..., 0.00152532..., 0.02347467...).
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("12.962588", report)
+        Assert.Contains("21.968573", report)
+        Assert.Contains("10.50.0015253", report)
+        Assert.Contains("210.023474", report)
+    End Sub
+
+End Class
