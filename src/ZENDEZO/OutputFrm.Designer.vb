@@ -273,7 +273,6 @@ Partial Public NotInheritable Class OutputFrm
     Private _scrollOffset As Integer
     Private _cellSuffix As String
 
-    Friend WithEvents TargetTree As System.Windows.Forms.TreeView
     Friend WithEvents PanelTwo As RenlevoControls.PanelNC
     Friend WithEvents MenuItemThree2 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuItemFour2 As System.Windows.Forms.ToolStripMenuItem
@@ -868,7 +867,6 @@ Partial Public NotInheritable Class OutputFrm
         Me.contextMenuEditCut = New System.Windows.Forms.ToolStripMenuItem()
         Me.contextMenuEditCopy = New System.Windows.Forms.ToolStripMenuItem()
         Me.contextMenuEditPaste = New System.Windows.Forms.ToolStripMenuItem()
-        Me.TargetTree = New System.Windows.Forms.TreeView()
         Me.PanelTwo = New RenlevoControls.PanelNC()
         Me.MenuItemThree2 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItemFour2 = New System.Windows.Forms.ToolStripMenuItem()
@@ -2811,10 +2809,6 @@ Partial Public NotInheritable Class OutputFrm
         '
         Me.contextMenuEditPaste.Name = "contextMenuEditPaste"
         '
-        'TargetTree
-        '
-        Me.TargetTree.Name = "TargetTree"
-        '
         'PanelTwo
         '
         Me.PanelTwo.Name = "PanelTwo"
@@ -3110,7 +3104,6 @@ Partial Public NotInheritable Class OutputFrm
         Me.Controls.Add(Me.Btn_Open)
         Me.Controls.Add(Me.BtnNew)
         Me.Controls.Add(Me.BtnOpen)
-        Me.Controls.Add(Me.TargetTree)
         Me.Controls.Add(Me.PanelTwo)
         Me.Controls.Add(Me.PanelOne)
         Me.Controls.Add(Me.FirstButton)
