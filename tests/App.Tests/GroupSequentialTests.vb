@@ -25,6 +25,8 @@ Public Class GroupSequentialTests
         GlobalSettings.CurrentTextLine.Font.Size = 10
         Dim grid As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
         grid.WorkBooks_Init()
+        ' The design reads no data: its two columns are empty, whatever an earlier test typed there.
+        grid.Sheet.ClearRange(0, 0, grid.Sheet.RowCount, grid.Sheet.ColumnCount, True)
         ' The report windows as AutoReportModule.InitializeOutputFrames makes them, not shown, and
         ' the run marked so that RestoreOutputView leaves the window hidden.
         GlobalSettings.LastOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opStandardPrint, 0)

@@ -25,6 +25,7 @@ Public Class ProcedureTests
         GlobalSettings.CurrentTextLine.Font.Size = 10
         Dim grid As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
         grid.WorkBooks_Init()
+        grid.Sheet.ClearRange(0, 0, grid.Sheet.RowCount, grid.Sheet.ColumnCount, True)
         For row As Integer = 0 To 4
             grid.Sheet.SetValue(row, 0, CDbl(row + 4))
             grid.Sheet.SetValue(row, 1, 1.0)
