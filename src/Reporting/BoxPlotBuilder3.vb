@@ -36,17 +36,27 @@ Namespace Reporting
 		End Sub
 
 		Private Sub DrawCharts()
+			DrawEachChart(panelObjs, formType = ZENDEZO.Enums._FormType.BarChartFrm2,
+				Sub(plotIn) BarChartRenderer.ShowPlotEditor(formType, plotKind, plotIn.SPL.NumRows, plotIn, plotCount, plotNames, panelObjs(6).V(0), CInt(panelObjs(7).V(0)), panel))
+		End Sub
+
+		''' <summary>
+		''' Reads the chart panel (label variable in slot 2) and hands show each chart's data: all
+		''' variables as the second factor of one chart when twoFactors, else one chart a variable,
+		''' polling for cancel between them.
+		''' </summary>
+		Friend Shared Sub DrawEachChart(ByVal panelObjs As Reporting2.PanelObjType(), ByVal twoFactors As Boolean, ByVal show As Action(Of LegendDrawing.BoxPlotInStructure))
 			Dim table As ChartTable
 			If Not ReadChartTable(panelObjs, 2, table) Then Return
-			If formType = ZENDEZO.Enums._FormType.BarChartFrm2 Then
+			If twoFactors Then
 				Dim plotIn As New LegendDrawing.BoxPlotInStructure
 				LoadChartData(table, 0, plotIn)
-				BarChartRenderer.ShowPlotEditor(formType, plotKind, plotIn.SPL.NumRows, plotIn, plotCount, plotNames, panelObjs(6).V(0), CInt(panelObjs(7).V(0)), panel)
+				show(plotIn)
 			Else
 				For k As Integer = 1 To table.NumVars
 					Dim plotIn As New LegendDrawing.BoxPlotInStructure
 					LoadChartData(table, k, plotIn)
-					BarChartRenderer.ShowPlotEditor(formType, plotKind, plotIn.SPL.NumRows, plotIn, plotCount, plotNames, panelObjs(6).V(0), CInt(panelObjs(7).V(0)), panel)
+					show(plotIn)
 					ChartHelpers.PollForCancel()
 				Next
 			End If

@@ -33,20 +33,8 @@ Namespace Reporting
 		End Sub
 
 		Private Sub DrawCharts()
-			Dim table As BoxPlotBuilder3.ChartTable
-			If Not BoxPlotBuilder3.ReadChartTable(panelObjs, 2, table) Then Return
-			If formType = ZENDEZO.Enums._FormType.BarChart3DFrm2 Then
-				Dim plotIn As New LegendDrawing.BoxPlotInStructure
-				BoxPlotBuilder3.LoadChartData(table, 0, plotIn)
-				BarChart3DBuilder.ShowNotesAndEditor(formType, plotKind, plotIn.SPL.NumRows, plotIn, plotCount, plotNames, panelObjs(6).V(0), CInt(panelObjs(7).V(0)), panel)
-			Else
-				For k As Integer = 1 To table.NumVars
-					Dim plotIn As New LegendDrawing.BoxPlotInStructure
-					BoxPlotBuilder3.LoadChartData(table, k, plotIn)
-					BarChart3DBuilder.ShowNotesAndEditor(formType, plotKind, plotIn.SPL.NumRows, plotIn, plotCount, plotNames, panelObjs(6).V(0), CInt(panelObjs(7).V(0)), panel)
-					ChartHelpers.PollForCancel()
-				Next
-			End If
+			BoxPlotBuilder3.DrawEachChart(panelObjs, formType = ZENDEZO.Enums._FormType.BarChart3DFrm2,
+				Sub(plotIn) BarChart3DBuilder.ShowNotesAndEditor(formType, plotKind, plotIn.SPL.NumRows, plotIn, plotCount, plotNames, panelObjs(6).V(0), CInt(panelObjs(7).V(0)), panel))
 		End Sub
 	End Class
 End Namespace
