@@ -20,6 +20,9 @@ Partial Module HistogramAxis
          Legend.InitializeMargins()
          Labs.Initialize()
          PlotDataSet.AllocateArrays()
+         ' As the saved-settings read (PlotDataType.LoadFromString) ends: LogScale and the X and Y
+         ' indexes that Render writes the axis scales through.
+         PlotDataSet.InitializeOrientation()
          Meta.AllocateArrays()
          Me.PlotSubType = SubType
 
