@@ -61,13 +61,13 @@ Partial Module RegressionModule
                 Value08 = value
             End Set
         End Property
-        ''' <summary>Value09: the standard deviation.</summary>
+        ''' <summary>Value05: the pooled standard deviation (DescriptiveStatistics.ComputeTwoSampleTest).</summary>
         Public Property StdDev As Double
             Get
-                Return Value09
+                Return Value05
             End Get
             Set(value As Double)
-                Value09 = value
+                Value05 = value
             End Set
         End Property
     End Structure

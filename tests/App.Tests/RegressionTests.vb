@@ -1,0 +1,82 @@
+''' <summary>
+''' The two-period crossover comparison (procedure 145, ReportBuilder9, as PanelFrm dispatches it):
+''' each subject's period 1 and period 2 responses and sequence typed into the data window, and
+''' the report window's first table showing the treatment difference of the two sequences' half
+''' period differences with its pooled standard deviation, standard error, t and confidence limits,
+''' a stratum mean with its standard error, and the test table's probability.
+''' </summary>
+Public Class RegressionTests
+
+    <Fact>
+    Public Sub CrossoverReportsTreatmentDifferenceAndLimits()
+        ' Sequence 1 pairs (10, 12), (12, 16), (14, 20): half differences 1, 2, 3, mean 2, sum of
+        ' squares 2. Sequence 2 pairs (12, 10), (14, 14), (16, 18): half differences -1, 0, 1,
+        ' mean 0, sum of squares 2. Difference 2 - 0 = 2 on 3 + 3 - 2 = 4 df; pooled variance
+        ' (2 + 2) / 4 = 1 (pooled sd 1), standard error Sqrt(1 * (1/3 + 1/3)) = Sqrt(2/3) =
+        ' 0.81649658, t = 2 / 0.81649658 = Sqrt(6) = 2.44948974. The 95% t quantile on 4 df is
+        ' 2.77644511, so the limits are 2 -/+ 2.77644511 * 0.81649658 = -0.26695794 and 4.26695794.
+        ' For 4 df, P(|T| < t) = Sqrt(x) * (1 + (1 - x) / 2) with x = 6 / (6 + 4) = 0.6:
+        ' 0.77459667 * 1.2 = 0.92951600, so the two-sided probability is 0.07048400.
+        ' Stratum 1 (sequence 1's period 1, 10 12 14, mean 12 sd 2; sequence 2's period 2,
+        ' 10 14 18, mean 14 sd 4): n 6, mean (12 + 14) / 2 = 13, standard error
+        ' Sqrt(4/3 + 16/3) / 2 = 1.2909944.
+        GlobalSettings.FirstRowIndex = 10
+        ReDim GlobalSettings.UpdateMessages(1000)
+        GlobalSettings.PlotTop = -12
+        GlobalSettings.PlotRatio = 10 ^ GlobalSettings.PlotTop
+        GlobalSettings.CurrentTextLine.Font.FontName = System.Drawing.SystemFonts.DefaultFont.Name
+        GlobalSettings.CurrentTextLine.Font.Size = 10
+        Dim grid As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
+        grid.WorkBooks_Init()
+        grid.Sheet.ClearRange(0, 0, grid.Sheet.RowCount, grid.Sheet.ColumnCount, True)
+        Dim data(,) As Double = {{10, 12, 1}, {12, 16, 1}, {14, 20, 1}, {12, 10, 2}, {14, 14, 2}, {16, 18, 2}}
+        For row As Integer = 0 To 5
+            For col As Integer = 0 To 2
+                grid.Sheet.SetValue(row, col, data(row, col))
+            Next
+        Next
+        ' The report windows as AutoReportModule.InitializeOutputFrames makes them, not shown, and
+        ' the run marked so that RestoreOutputView leaves the window hidden.
+        GlobalSettings.LastOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opStandardPrint, 0)
+        GlobalSettings.ActiveOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opGenerateOutput, 0)
+        GlobalSettings.IsProbabilityCalculated = True
+
+        ' The slots panel 145 (ControlLayoutBuilder2) fills and its entry reads: period 1, period 2
+        ' and sequence columns 1 to 3, the sequence labels, 95% limits, the first table (12) and
+        ' the test table (129), the first entry of each number format list, a zero null
+        ' difference, two-sided.
+        Dim panel As New ZENDEZO.PanelFrm
+        ReDim panel.PanelObjects(200)
+        For slot As Integer = 0 To 200
+            ReDim panel.PanelObjects(slot).V(0)
+            panel.PanelObjects(slot).V(0) = 0
+        Next
+        panel.PanelObjects(1).V(0) = "1"
+        panel.PanelObjects(2).V(0) = "2"
+        panel.PanelObjects(3).V(0) = "3"
+        panel.PanelObjects(4).V(0) = "AB"
+        panel.PanelObjects(5).V(0) = "BA"
+        panel.PanelObjects(8).V(0) = "95"
+        panel.PanelObjects(27).V(0) = "0.05"
+        panel.PanelObjects(69).V(0) = "0"
+        panel.PanelObjects(12).V(0) = 1
+        panel.PanelObjects(129).V(0) = 1
+
+        Dim procId As Integer = 145
+        Dim newProc As New ReportBuilder9
+        newProc.LoadPanelSettings(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        ' The cells of a row stand side by side, as their separators are blank: label, N,
+        ' estimate, standard deviation, standard error, t, lower and upper limit; a stratum row's
+        ' label, N, mean and standard error; the test row's null difference, estimate, standard
+        ' error, t, df and probability. The values stand unrounded.
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("6210.81649658092772", report)
+        Assert.Contains("2.44948974278318-0.26695793", report)
+        Assert.Contains("4.26695793", report)
+        Assert.Contains("AB6131.29099444", report)
+        Assert.Contains("2.4494897427831840.07048399", report)
+    End Sub
+
+End Class
