@@ -79,4 +79,29 @@ Public Class RegressionTests
         Assert.Contains("2.4494897427831840.07048399", report)
     End Sub
 
+    <Fact>
+    Public Sub TwoSampleTestTakesTheChosenTailAndNeedsDegreesOfFreedom()
+        ' The half differences above: n 3 and 3, means 2 and 0, sums of squares 2 and 2, so
+        ' t = Sqrt(6) on 4 df with P(|T| < t) = 0.92951600. One-sided: P(T > t) = 0.0352420 and
+        ' P(T < t) = 0.9647580. A null difference of 2 gives t = 0 and the two-sided p 1. With one
+        ' value in each sample no df remain: t 0, p 1 and both limits at the estimate.
+        Dim one, two As RegressionModule.MomentAccumulator
+        Dim result As RegressionModule.AxisSettings
+        one.Value02 = 3 : one.Value03 = 2 : one.Value04 = 2
+        two.Value02 = 3 : two.Value03 = 0 : two.Value04 = 2
+        DescriptiveStatistics.ComputeTwoSampleTest(1, 0.95, result, one, two, 0, ZENDEZO.Enums._AlternativeHypo.GreaterThan)
+        Assert.Equal(0.035242, result.Value06, 6)
+        DescriptiveStatistics.ComputeTwoSampleTest(1, 0.95, result, one, two, 0, ZENDEZO.Enums._AlternativeHypo.LessThan)
+        Assert.Equal(0.964758, result.Value06, 6)
+        DescriptiveStatistics.ComputeTwoSampleTest(1, 0.95, result, one, two, 2, ZENDEZO.Enums._AlternativeHypo.NotEqual)
+        Assert.Equal(0.0, result.Value04, 10)
+        Assert.Equal(1.0, result.Value06, 10)
+        one.Value02 = 1 : two.Value02 = 1
+        DescriptiveStatistics.ComputeTwoSampleTest(1, 0.95, result, one, two, 0, ZENDEZO.Enums._AlternativeHypo.NotEqual)
+        Assert.Equal(0.0, result.Value04, 10)
+        Assert.Equal(1.0, result.Value06, 10)
+        Assert.Equal(2.0, result.Value07, 10)
+        Assert.Equal(2.0, result.Value08, 10)
+    End Sub
+
 End Class
