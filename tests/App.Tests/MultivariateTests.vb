@@ -14,6 +14,34 @@ Public Class MultivariateTests
         ' (1 - 0.36) / 0.36 * 3 = 5.3333 = t^2 with t = 2.3094 on 3 df, whose two-sided
         ' probability is 1 - 2/pi * (atan(u) + u / (1 + u^2)) with u = t / Sqrt(3) = 4/3:
         ' 1 - 0.636620 * (0.927295 + 0.48) = 0.104088.
+        Dim report As String = RunProcedure44({1, 2, 3, 4, 5}, {2, 1, 4, 3, 5}, Nothing)
+
+        ' The cells of the row stand side by side, as their separators are blank: pair 1, the
+        ' canonical correlation, the eigenvalue, F, its df 1 and 3, the probability and Wilks'
+        ' lambda, unrounded (5.33333333333334, 0.104088038661823).
+        Assert.Matches("10\.80\.645\.3333\d*130\.104088\d*0\.36", report)
+    End Sub
+
+    <Fact>
+    Public Sub PartialledVariableIsSweptOutBeforeTheCanonicalPair()
+        ' Centred, X = (1, 1, -1, -1), Z = (1, -1, 1, -1) and Y = (3, -1, -1, -1) = X + Z + (1, -1,
+        ' -1, 1): r(X,Y) = r(Z,Y) = 4 / Sqrt(4 * 12) = 0.57735 and r(X,Z) = 0. With Z partialled
+        ' out, r(X,Y.Z) = (0.57735 - 0) / Sqrt((1 - 0) * (1 - 1/3)) = 0.70711, eigenvalue 0.5 and
+        ' Wilks' lambda 0.5. The error df lose one for Z: 4 - 1 - 1 - 1 = 1, so F = (1 - 0.5) / 0.5
+        ' * 1 = 1 on 1 and 1 df, t = 1 on 1 df: p = 1 - 2/pi * atan(1) = 0.5.
+        Dim report As String = RunProcedure44({2, 2, 0, 0}, {5, 1, 1, 1}, {2, 0, 2, 0})
+
+        ' Pair 1, 0.70710678..., 0.5, F 1, df 1 and 1, p (0.499999999999954 from the F integral)
+        ' and Wilks' lambda 0.5, side by side.
+        Assert.Matches("10\.707106\d*0\.5111(0\.5|0\.49999\d*)0\.5", report)
+    End Sub
+
+    ''' <summary>
+    ''' Types the columns into the data window (x, y and the partialled variable, if any, in
+    ''' columns 1 to 3), fills the slots procedure 44's entry reads and runs it as PanelFrm does;
+    ''' returns the report window's text.
+    ''' </summary>
+    Private Shared Function RunProcedure44(x() As Double, y() As Double, z() As Double) As String
         ' What the start sets: the data window's sheets, the message table's size, the precision
         ' exponent of the options window and the report font.
         GlobalSettings.FirstRowIndex = 10
@@ -25,10 +53,10 @@ Public Class MultivariateTests
         Dim grid As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
         grid.WorkBooks_Init()
         grid.Sheet.ClearRange(0, 0, grid.Sheet.RowCount, grid.Sheet.ColumnCount, True)
-        Dim y() As Double = {2, 1, 4, 3, 5}
-        For row As Integer = 0 To 4
-            grid.Sheet.SetValue(row, 0, CDbl(row + 1))
+        For row As Integer = 0 To UBound(x)
+            grid.Sheet.SetValue(row, 0, x(row))
             grid.Sheet.SetValue(row, 1, y(row))
+            If z IsNot Nothing Then grid.Sheet.SetValue(row, 2, z(row))
         Next
         ' The report windows as AutoReportModule.InitializeOutputFrames makes them, not shown, and
         ' the run marked so that RestoreOutputView leaves the window hidden.
@@ -36,7 +64,7 @@ Public Class MultivariateTests
         GlobalSettings.ActiveOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opGenerateOutput, 0)
         GlobalSettings.IsProbabilityCalculated = True
 
-        ' The slots the entry reads: the first list column 1 (3), the second column 2 (4), no
+        ' The slots the entry reads: the first list column 1 (3), the second column 2 (4), the
         ' partialled variables (5), tolerance 1E-6 (6), one canonical pair (8), the test section
         ' alone (14), no plots and no scores stored (69, 70); the labels (1, 2) empty.
         Dim panel As New ZENDEZO.PanelFrm
@@ -50,6 +78,7 @@ Public Class MultivariateTests
         Next
         panel.PanelObjects(3).V(0) = "1"
         panel.PanelObjects(4).V(0) = "2"
+        If z IsNot Nothing Then panel.PanelObjects(5).V(0) = "3"
         panel.PanelObjects(6).V(0) = "6"
         panel.PanelObjects(8).V(0) = "1"
         panel.PanelObjects(14).V(0) = 1
@@ -58,12 +87,7 @@ Public Class MultivariateTests
         Dim newProc As New FactorAnalysis
         newProc.LoadPanelData(ProcIdNum, panel.PanelObjects, panel)
         GlobalSettings.IsProbabilityCalculated = False
-
-        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
-        ' The cells of the row stand side by side, as their separators are blank: pair 1, the
-        ' canonical correlation, the eigenvalue, F, its df 1 and 3, the probability and Wilks'
-        ' lambda, unrounded (5.33333333333334, 0.104088038661823).
-        Assert.Matches("10\.80\.645\.3333\d*130\.104088\d*0\.36", report)
-    End Sub
+        Return GlobalSettings.LastOutputForm.TextControl1.Text
+    End Function
 
 End Class
