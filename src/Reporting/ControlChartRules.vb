@@ -53,7 +53,8 @@ Module ControlChartRules
     ''' <summary>
     ''' Sets First, Last and N of a row range for a sheet of lastRow rows. A design row range
     ''' (method 1) keeps its FirstRow to LastRow, cut to the sheet; every other method scans all
-    ''' rows, 1 to lastRow, and selects its rows later.
+    ''' rows, 1 to lastRow, and selects its rows later. The range is one segment (NumSegments 1,
+    ''' rFirst(1) to RLast(1)) over First to Last, the segment the chart builders compute limits in.
     ''' </summary>
     Public Sub SetRowRange(ByVal lastRow As Integer, ByRef range As ChartParameterTypes.RowRangeType)
         If range.Method = CalcMethodType.DesignRowRange AndAlso range.FirstRow > 0 Then
@@ -65,6 +66,9 @@ Module ControlChartRules
         End If
         If range.Last < range.First Then range.Last = range.First - 1
         range.N = range.Last - range.First + 1
+        range.NumSegments = 1
+        range.rFirst = New Integer() {0, range.First}
+        range.RLast = New Integer() {0, range.Last}
     End Sub
 
     Public Sub SetRowRange(ByVal lastRow As Integer, ByRef range As ChartParameterTypes.RowRangeExtType)
@@ -77,6 +81,9 @@ Module ControlChartRules
         End If
         If range.Last < range.First Then range.Last = range.First - 1
         range.N = range.Last - range.First + 1
+        range.NumSegments = 1
+        range.rFirst = New Integer() {0, range.First}
+        range.RLast = New Integer() {0, range.Last}
     End Sub
 
     ''' <summary>
