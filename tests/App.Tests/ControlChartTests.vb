@@ -36,23 +36,26 @@ Public Class ControlChartTests
 
     ''' <summary>
     ''' Types the values into column 1 of the data window and runs procedure 187 on it with
-    ''' 2-sigma limits, the group statistics and the run report; rules names the run tests chosen
-    ''' (panel slots 26, 27, 28, 31, 32 for rules 1 to 5). Gives the report window's text.
+    ''' 2-sigma limits, the group statistics, the run report and the chart (whose settings stop at
+    ''' number formats built from the blank string store, so only the report is read); rules names
+    ''' the run tests chosen (panel slots 26, 27, 28, 31, 32 for rules 1 to 5). Gives the report
+    ''' window's text.
     ''' </summary>
-    Private Shared Function RunIndividualsChart(ByVal values() As Double, ParamArray rules() As Integer) As String
+    Private Shared Function RunIndividualsChart(ByVal column() As Double, ParamArray rules() As Integer) As String
         ' What the start sets: the data window's sheets, the message table's size, the precision
-        ' exponent of the options window and the report font.
+        ' exponent of the options window, the report font and the number format.
         GlobalSettings.FirstRowIndex = 10
         ReDim GlobalSettings.UpdateMessages(1000)
         GlobalSettings.PlotTop = -12
         GlobalSettings.PlotRatio = 10 ^ GlobalSettings.PlotTop
         GlobalSettings.CurrentTextLine.Font.FontName = System.Drawing.SystemFonts.DefaultFont.Name
         GlobalSettings.CurrentTextLine.Font.Size = 10
+        Values.NumberFormat = Globalization.CultureInfo.CurrentCulture.NumberFormat
         Dim grid As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
         grid.WorkBooks_Init()
         grid.Sheet.ClearRange(0, 0, grid.Sheet.RowCount, grid.Sheet.ColumnCount, True)
-        For row As Integer = 0 To values.Length - 1
-            grid.Sheet.SetValue(row, 0, values(row))
+        For row As Integer = 0 To column.Length - 1
+            grid.Sheet.SetValue(row, 0, column(row))
         Next
         ' The report windows as AutoReportModule.InitializeOutputFrames makes them, not shown, and
         ' the run marked so that RestoreOutputView leaves the window hidden.
@@ -63,7 +66,8 @@ Public Class ControlChartTests
         ' The slots the entry reads: measurement column 1 (1) without a label column (2), all rows
         ' (4 and 8 = 0), 2-sigma primary limits and no secondary or 1-sigma ones (12, 13, 15), no
         ' specification limits or target (33 to 35), computed mean and sigma (36, 39 = 0), the
-        ' group statistics (46) and run report (48), no chart (49).
+        ' group statistics (46), the run report (48) and the chart (49) with no saved settings (64)
+        ' and no editor (65 = 0).
         Dim panel As New ZENDEZO.PanelFrm
         ReDim panel.PanelObjects(330)
         For slot As Integer = 0 To 330
@@ -82,6 +86,8 @@ Public Class ControlChartTests
         Next
         panel.PanelObjects(46).V(0) = 1
         panel.PanelObjects(48).V(0) = 1
+        panel.PanelObjects(49).V(0) = 1
+        panel.PanelObjects(64).V(0) = ""
 
         Dim procId As Integer = 187
         Dim newProc As New XbarChartBuilder
