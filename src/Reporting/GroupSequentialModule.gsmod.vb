@@ -8,11 +8,31 @@ Partial Module GroupSequentialModule
     ''' N2In. With increments of 30 and entries 0, 60, 0 the totals are 30, 60, 90. When the final
     ''' total is zero the looks are spaced evenly (33.3, 66.7, 100 for three stages) and Info is 0.
     ''' looks(0).NumStagesData becomes the last stage that holds data (a count entered for it), or 0.
+    ''' It also sets the stages' variance parameters (the callers name this step ComputeStageSigmas,
+    ''' InitializeSigmas, InitializeStageVariances, MeanppAnalysis), which the information routines
+    ''' read stage by stage: a stage k without its own Sig1K(k), Sig2K(k) takes the entered Sig1K(0),
+    ''' Sig2K(0); one without an observed Sig1Stg(k), Sig2Stg(k) takes the planned value; and each
+    ''' later look that holds none of these arrays gets a copy of look 0's.
     ''' </summary>
     Friend Sub ComputeCumulativeStages(ByVal looks() As LookType, ByRef meanType As GSMeanType)
         Dim numStages As Integer = looks(0).NumStages
         Dim total1 As Double = 0
         Dim total2 As Double = 0
+
+        With looks(0)
+            For stage As Integer = 1 To System.Math.Min(numStages, UBound(.Sig1K))
+                If .Sig1K(stage) <= 0 Then .Sig1K(stage) = .Sig1K(0)
+                If .Sig2K(stage) <= 0 Then .Sig2K(stage) = .Sig2K(0)
+                If .Sig1Stg IsNot Nothing AndAlso .Sig1Stg(stage) <= 0 Then .Sig1Stg(stage) = .Sig1K(stage)
+                If .Sig2Stg IsNot Nothing AndAlso .Sig2Stg(stage) <= 0 Then .Sig2Stg(stage) = .Sig2K(stage)
+            Next stage
+        End With
+        For look As Integer = 1 To System.Math.Min(numStages, UBound(looks))
+            If looks(look).Sig1K Is Nothing Then looks(look).Sig1K = CType(looks(0).Sig1K.Clone(), Double())
+            If looks(look).Sig2K Is Nothing Then looks(look).Sig2K = CType(looks(0).Sig2K.Clone(), Double())
+            If looks(look).Sig1Stg Is Nothing AndAlso looks(0).Sig1Stg IsNot Nothing Then looks(look).Sig1Stg = CType(looks(0).Sig1Stg.Clone(), Double())
+            If looks(look).Sig2Stg Is Nothing AndAlso looks(0).Sig2Stg IsNot Nothing Then looks(look).Sig2Stg = CType(looks(0).Sig2Stg.Clone(), Double())
+        Next look
 
         looks(0).NumStagesData = 0
         For stage As Integer = 1 To numStages

@@ -75,4 +75,104 @@ Public Class GroupSequentialTests
         Assert.Contains("210.023474", report)
     End Sub
 
+    ''' <summary>
+    ''' The two-means non-inferiority design (procedure 504, GSTwoMeansNI, as PanelFrm dispatches
+    ''' it): two equally spaced looks, sigmas 2 and 1, 50 subjects a group, and the report's
+    ''' information table giving each look's planned and actual information.
+    ''' </summary>
+    <Fact>
+    Public Sub TwoMeansNonInferiorityDesignReportsMaximumInformation()
+        ' Information of a difference of means: n1 n2 / (n2 s1^2 + n1 s2^2) = 2500 / (200 + 50) = 10
+        ' at the last look; the first look, at fraction 0.5 with 25 a group, 625 / 125 = 5. A row
+        ' reads look, planned and actual fraction, planned and actual information, N1, N2, sigmas.
+        StartDesignRun()
+        Dim panel As ZENDEZO.PanelFrm = NewDesignPanel()
+        panel.PanelObjects(54).V(0) = 2
+        panel.PanelObjects(64).V(0) = 1
+        panel.PanelObjects(85).V(0) = 1
+        panel.PanelObjects(70).V(0) = "0.025"
+        panel.PanelObjects(71).V(0) = "0.1"
+        panel.PanelObjects(69).V(0) = "1"
+        panel.PanelObjects(74).V(0) = "0"
+        panel.PanelObjects(323).V(0) = "0.5"
+        panel.PanelObjects(114).V(0) = "2"
+        panel.PanelObjects(115).V(0) = "1"
+        panel.PanelObjects(116).V(0) = "50"
+        panel.PanelObjects(117).V(0) = "50"
+        panel.PanelObjects(142).V(0) = "90"
+
+        Dim procId As Integer = 504
+        Dim newProc As New ZENDEZO.GSTwoMeansNI
+        newProc.ComputeGroupSequentialDesign(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("10.50.555252521", report)
+        Assert.Contains("2111010505021", report)
+    End Sub
+
+    ''' <summary>
+    ''' The group-sequential design of two proportions (procedure 502, GSTwoProps): two equally
+    ''' spaced looks, proportions 0.5 and 0.3, 100 subjects a group, and the information table.
+    ''' </summary>
+    <Fact>
+    Public Sub TwoProportionsDesignReportsMaximumInformation()
+        ' Unpooled variance of p1 - p2 (the procedure's VarEstType 1): 0.25 / 100 + 0.21 / 100 =
+        ' 0.0046, so the maximum information is 1 / 0.0046 = 217.3913; the first look, at
+        ' fraction 0.5, 108.6957.
+        StartDesignRun()
+        Dim panel As ZENDEZO.PanelFrm = NewDesignPanel()
+        panel.PanelObjects(54).V(0) = 2
+        panel.PanelObjects(64).V(0) = 1
+        panel.PanelObjects(85).V(0) = 1
+        panel.PanelObjects(70).V(0) = "0.025"
+        panel.PanelObjects(71).V(0) = "0.1"
+        panel.PanelObjects(69).V(0) = "0.5"
+        panel.PanelObjects(74).V(0) = "0.3"
+        panel.PanelObjects(116).V(0) = "100"
+        panel.PanelObjects(117).V(0) = "100"
+        panel.PanelObjects(142).V(0) = "90"
+
+        Dim procId As Integer = 502
+        Dim newProc As New ZENDEZO.GSTwoProps
+        newProc.GSTwoPropProcessPanels(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("10.50.5108.695652", report)
+        Assert.Contains("211217.391304", report)
+    End Sub
+
+    ''' <summary>What the start sets before a design runs, and report windows that stay hidden.</summary>
+    Private Sub StartDesignRun()
+        GlobalSettings.FirstRowIndex = 10
+        ReDim GlobalSettings.UpdateMessages(1000)
+        GlobalSettings.PlotTop = -12
+        GlobalSettings.PlotRatio = 10 ^ GlobalSettings.PlotTop
+        GlobalSettings.CurrentTextLine.Font.FontName = System.Drawing.SystemFonts.DefaultFont.Name
+        GlobalSettings.CurrentTextLine.Font.Size = 10
+        Dim grid As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
+        grid.WorkBooks_Init()
+        grid.Sheet.ClearRange(0, 0, grid.Sheet.RowCount, grid.Sheet.ColumnCount, True)
+        GlobalSettings.LastOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opStandardPrint, 0)
+        GlobalSettings.ActiveOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opGenerateOutput, 0)
+        GlobalSettings.IsProbabilityCalculated = True
+    End Sub
+
+    ''' <summary>A procedure panel with every slot 0, the text slots empty, data column 1 by column 2.</summary>
+    Private Function NewDesignPanel() As ZENDEZO.PanelFrm
+        Dim panel As New ZENDEZO.PanelFrm
+        ReDim panel.PanelObjects(340)
+        For slot As Integer = 0 To 340
+            ReDim panel.PanelObjects(slot).V(0)
+            panel.PanelObjects(slot).V(0) = 0
+        Next
+        For Each textSlot As Integer In {5, 7, 8, 20, 21, 58, 59, 60, 61, 316, 317, 318, 319}
+            panel.PanelObjects(textSlot).V(0) = ""
+        Next
+        panel.PanelObjects(63).V(0) = "1"
+        panel.PanelObjects(121).V(0) = "2"
+        Return panel
+    End Function
+
 End Class
