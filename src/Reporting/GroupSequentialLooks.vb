@@ -7,7 +7,9 @@ Module GroupSequentialLooks
 
     ''' <summary>
     ''' Copies looks 0 to count of source into target (enlarged when too short), each as its own
-    ''' clone, with the number of sides of the test set to sides.
+    ''' clone, whose spending is split over sides sides, or over the look's own sides where it has
+    ''' more: the plain copies of designs 1 and 2 and their copies back pass 1, and a two-sided
+    ''' design 2 keeps its two sides, which its halved nominal levels and doubled spending assume.
     ''' </summary>
     Public Sub CopyLooks(ByVal count As Integer, ByVal sides As Double, ByVal source() As GroupSequentialModule.LookType, ByRef target() As GroupSequentialModule.LookType)
         If source Is Nothing Then Exit Sub
@@ -15,7 +17,7 @@ Module GroupSequentialLooks
         If target Is Nothing OrElse target.Length < last + 1 Then ReDim Preserve target(last)
         For i As Integer = 0 To last
             target(i) = CType(source(i).Clone(), GroupSequentialModule.LookType)
-            target(i).Sides = sides
+            target(i).Sides = System.Math.Max(sides, source(i).Sides)
         Next
     End Sub
 

@@ -143,6 +143,42 @@ Public Class GroupSequentialTests
         Assert.Contains("211217.391304", report)
     End Sub
 
+    ''' <summary>
+    ''' The two-sided design (design 2) of procedure 517: three equally spaced looks and the
+    ''' Pocock-type spending function splitting alpha 0.05 over both sides, each look's boundaries
+    ''' symmetric about 0 and the alpha spent adding up to 0.05.
+    ''' </summary>
+    <Fact>
+    Public Sub TwoSidedDesignSplitsAlphaOverBothBoundaries()
+        ' Lan-DeMets Pocock-type spending alpha(t) = alpha ln(1 + (e - 1) t): at t = 1/3,
+        ' 0.05 ln(1.572761) = 0.0226416, 0.0113208 a side, so the first boundaries are
+        ' +-Phi^-1(1 - 0.0113208) = +-2.279428. The last look spends 0.05 - 0.05 ln(2.145521) =
+        ' 0.0118309, 0.05 in all. A one-sided copy of the looks would give 2.002014 and spend 0.10.
+        StartDesignRun()
+        Dim panel As ZENDEZO.PanelFrm = NewDesignPanel()
+        panel.PanelObjects(41).V(0) = 1
+        panel.PanelObjects(54).V(0) = 3
+        panel.PanelObjects(85).V(0) = 2
+        panel.PanelObjects(70).V(0) = "0.05"
+        panel.PanelObjects(71).V(0) = "0.1"
+        panel.PanelObjects(69).V(0) = "1"
+        panel.PanelObjects(74).V(0) = "0"
+        panel.PanelObjects(114).V(0) = "1"
+        panel.PanelObjects(116).V(0) = "100"
+        panel.PanelObjects(142).V(0) = "95"
+
+        Dim procId As Integer = 517
+        Dim newProc As New ZENDEZO.GSOneMeanZ
+        newProc.RunGroupSequentialAnalysis(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        ' Look, upper and lower boundary, fraction; later look, fraction, alpha spent at it, so far.
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("12.279428", report)
+        Assert.Contains("-2.279428", report)
+        Assert.Contains("310.01183087", report)
+    End Sub
+
     ''' <summary>What the start sets before a design runs, and report windows that stay hidden.</summary>
     Private Sub StartDesignRun()
         GlobalSettings.FirstRowIndex = 10
