@@ -1,0 +1,72 @@
+Imports System.Drawing
+
+''' <summary>
+''' The pie chart (procedure 89, PieChartDataBuilder): the pie of a variable's values is rendered by
+''' PieChartDrawing.RenderPieChart, whose layout step (ChartRenderer2.LayoutPieChart) places the
+''' pie's data area on the page: in from the margins by the longest switched-on tick mark of each axis.
+''' </summary>
+Public Class GeometryChartTests
+
+    <Fact>
+    Public Sub PieChartLayoutPlacesTheDataAreaInsideTheMarginsAndTheLeftTickMarks()
+        ' What the start sets before any plot: number format, default colours, fills, lines.
+        Values.NumberFormat = Globalization.CultureInfo.CurrentCulture.NumberFormat
+        GlobalSettings.DefaultMargin.Initialize(0)
+        GlobalSettings.DefaultPadding.Reset()
+        GlobalSettings.TitleAlignment.ResetLines()
+        GlobalSettings.PageDimension.FillSymbols()
+
+        ' The pie input as PieChartDataBuilder loads it: one slice a row, values 1, 2 and 3.
+        Dim pieIn As New LegendStructures.PieChartInType
+        pieIn.XYData = New LegendStructures.PieArrayType(3) {}
+        With pieIn.SpInParms
+            .NumGroups = 3 : .NumGrp1s = 3 : .NumGrp2s = 1
+            ReDim .GroupName(3) : ReDim .Grp1Name(3)
+            For row As Integer = 1 To 3
+                .GroupName(row) = CStr(row) : .Grp1Name(row) = CStr(row)
+                pieIn.XYData(row).Group = row : pieIn.XYData(row).X = row : pieIn.XYData(row).Y = row
+            Next
+            .NumRows = 3
+            ' The job names its file from the (blank) string store; a real file name stands in.
+            .MetaFileName = PathHelper.GetNextMetafileName("pie", ".emf")
+        End With
+
+        ' Under the blank string store the pie's defaults stop at the legend labels' number format
+        ' (StrDup of an empty store string), after the page, margins and axes; the render stops at
+        ' the same format when it lays out the legend labels, after the axes and the legend.
+        Dim pie As LegendStructures.PieChartType
+        Try
+            pie.SetDefaults()
+        Catch ex As ArgumentException
+        End Try
+        ' In the pie dialog the user switches on the left axis's major tick marks, 6 long, and
+        ' leaves its minor ones, set 8 long, switched off.
+        pie.Axis(0).TickMajor.Active = 1
+        pie.Axis(0).TickMajor.Length = 6
+        pie.Axis(0).TickMinor.Active = 0
+        pie.Axis(0).TickMinor.Length = 8
+        Try
+            PieChartDrawing.RenderPieChart(pieIn, pie, New System.ComponentModel.BackgroundWorker())
+        Catch ex As ArgumentException
+        End Try
+
+        ' The render's next steps, as RenderPieChart runs them after the legend labels.
+        Using bmp As New Bitmap(700, 600), g As Graphics = Graphics.FromImage(bmp)
+            LegendLayout.FitLegendLayout(pie.PlotData.DataWidth, pie.PlotData.DataHeight, pie.Legend)
+            ChartRenderer2.LayoutPieChart(pie, g)
+        End Using
+
+        ' Left: the left margin 12 plus the room of the longest tick mark that is on: the major
+        ' ticks' 6, as the 8-long minor ticks are off (no left title, legend or axis line), 18.
+        ' Right: 18 plus the data width 600. The data area is the default 500 high, and its top
+        ' and bottom edges are the axis lines, as no ticks are on there.
+        With pie.Meta
+            Assert.Equal(18, .AxisLoc(0))
+            Assert.Equal(618, .AxisLoc(1))
+            Assert.Equal(500, .AxisLoc(3) - .AxisLoc(2))
+            Assert.Equal(.AxisLoc(2), .AxisLineLoc(2))
+            Assert.Equal(.AxisLoc(3), .AxisLineLoc(3))
+        End With
+    End Sub
+
+End Class
