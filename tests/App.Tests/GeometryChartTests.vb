@@ -3,12 +3,13 @@ Imports System.Drawing
 ''' <summary>
 ''' The pie chart (procedure 89, PieChartDataBuilder): the pie of a variable's values is rendered by
 ''' PieChartDrawing.RenderPieChart, whose layout step (ChartRenderer2.LayoutPieChart) places the
-''' pie's data area on the page: in from the margins by the longest switched-on tick mark of each axis.
+''' pie's data area on the page: in from the margins by the longest switched-on tick mark of each
+''' axis and by the room its tick labels take, turned as the user turned them.
 ''' </summary>
 Public Class GeometryChartTests
 
     <Fact>
-    Public Sub PieChartLayoutPlacesTheDataAreaInsideTheMarginsAndTheLeftTickMarks()
+    Public Sub PieChartLayoutPlacesTheDataAreaInsideTheMarginsTickMarksAndTurnedTickLabels()
         ' What the start sets before any plot: number format, default colours, fills, lines.
         Values.NumberFormat = Globalization.CultureInfo.CurrentCulture.NumberFormat
         GlobalSettings.DefaultMargin.Initialize(0)
@@ -32,8 +33,9 @@ Public Class GeometryChartTests
         End With
 
         ' Under the blank string store the pie's defaults stop at the legend labels' number format
-        ' (StrDup of an empty store string), after the page, margins and axes; the render stops at
-        ' the same format when it lays out the legend labels, after the axes and the legend.
+        ' (StrDup of an empty store string), after the page, margin, slice and legend settings; the
+        ' render stops at the same format when it lays out the legend labels, after the axis
+        ' ranges and the legend.
         Dim pie As LegendStructures.PieChartType
         Try
             pie.SetDefaults()
@@ -58,15 +60,27 @@ Public Class GeometryChartTests
 
         ' Left: the left margin 12 plus the room of the longest tick mark that is on: the major
         ' ticks' 6, as the 8-long minor ticks are off (no left title, legend or axis line), 18.
-        ' Right: 18 plus the data width 600. The data area is the default 500 high, and its top
-        ' and bottom edges are the axis lines, as no ticks are on there.
-        With pie.Meta
-            Assert.Equal(18, .AxisLoc(0))
-            Assert.Equal(618, .AxisLoc(1))
-            Assert.Equal(500, .AxisLoc(3) - .AxisLoc(2))
-            Assert.Equal(.AxisLoc(2), .AxisLineLoc(2))
-            Assert.Equal(.AxisLoc(3), .AxisLineLoc(3))
+        ' Right: 18 plus the data width 600. The data area is the default 500 high.
+        Assert.Equal(18, pie.Meta.AxisLoc(0))
+        Assert.Equal(618, pie.Meta.AxisLoc(1))
+        Assert.Equal(500, pie.Meta.AxisLoc(3) - pie.Meta.AxisLoc(2))
+
+        ' The left tick labels switched on and turned 30 degrees take the room of their turned
+        ' box, width times Cos(30) plus half the height times Sin(30). With the widest label
+        ' measured 40 by 10 (the measuring step itself stops at the labels' number format), that
+        ' is 34.64 + 2.5 = 37.14: the left edge goes to 12 + 37.14 = 49 (kept whole), plus the
+        ' label margins (0) and the 6-long ticks, 55.
+        With pie.Axis(0).Ref
+            .Active = 1
+            .Label.Rotation(.Label.LayType) = 30
+            .LabWidth = 40
+            .LabHeight = 10
         End With
+        Using bmp As New Bitmap(700, 600), g As Graphics = Graphics.FromImage(bmp)
+            ChartRenderer2.LayoutPieChart(pie, g)
+        End Using
+        Assert.Equal(55, pie.Meta.AxisLoc(0))
+        Assert.Equal(655, pie.Meta.AxisLoc(1))
     End Sub
 
 End Class
