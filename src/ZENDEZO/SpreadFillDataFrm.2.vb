@@ -30,7 +30,7 @@ Partial Public NotInheritable Class SpreadFillDataFrm
         Reporting.ImageFactory.RefreshControls(Me)
     End Sub
 
-    Private Sub OnNavButtonClick(sender As Object, e As EventArgs)
+    Private Sub OnNavButtonClick(sender As Object, e As EventArgs) Handles SecondaryButton.Click, PrimaryButton.Click
         ' Clicks do nothing unless UpdateVersionMajor is 0.
         If Reporting.GlobalSettings.UpdateVersionMajor = 0 Then
             ' sender must be a Button or its subclass, or CType throws InvalidCastException; the
