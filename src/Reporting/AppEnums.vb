@@ -525,8 +525,13 @@ Partial Module AppEnums
         Public Digits As Integer
         Public Statistic As FillKind
         Public Unit As String
-        Public CycleString As String
         Public ListText As String
+        ''' <summary>The list the fill cycles through: the dialog keeps it as ListText.</summary>
+        Public ReadOnly Property CycleString As String
+            Get
+                Return ListText
+            End Get
+        End Property
         Public [Step] As Double
         Public Sum, SumSquares, Mean, Shift, Lower, Upper As Double
         Public IsValid As Boolean

@@ -1,56 +1,113 @@
 ''' <summary>
 ''' The data window's fill tool (Data > Fill, ExecuteEditCommand 17) opens its dialog over the data
-''' window, and OK fills the chosen variable with the series the user set, as one undo step, into
-''' the cells the user sees.
+''' window, and OK fills the chosen variable with what the user set, as one undo step, into the
+''' cells the user sees.
 ''' </summary>
 Public Class DataToolsTests
 
     <Fact>
     Public Sub FillDialogFillsTheSelectedVariableWithASeries()
-        Dim grd As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
-        ' The start reads the new sheet's size from the settings: 5 variables, 10 rows.
-        GlobalSettings.ChartHeight = 5
-        GlobalSettings.ChartLeft = 10
-        grd.ResetWorkbook()
-        grd.GrdFrmLoadedFlag = True
-        ' The sheet's set-up names the variables from the string store and stops at the data
-        ' window's images, which the blank store cannot name: the test names them as a user would.
-        For i As Integer = 1 To 5
-            ProcDataHelpers.UpdateVariableCell(i, True, True, "X" & i, False, True)
-        Next
-        ' The fill keeps the cells it replaces in a file for its undo, in the temporary folder.
-        GlobalSettings.YAxisLabel = IO.Path.GetTempPath()
-        ' The user stands in variable 2, row 1.
+        Dim grd As ZENDEZO.GrdFrm = NewSheet()
+        ' The user stands in variable 2, row 1, and chooses Data > Fill.
         grd.Sheet.SetActiveCell(0, 1)
-
-        Dim dialog As ZENDEZO.SpreadFillDataFrm = AppHost.Forms.GetSpreadFillDataForm()
         Dim target As String = Nothing
-        AddHandler dialog.Shown,
-            Sub()
-                target = dialog.SearchWatermarkBox.Text
+        Dim dialog As ZENDEZO.SpreadFillDataFrm = RunFill(grd,
+            Sub(d)
+                target = d.SearchWatermarkBox.Text
                 ' A series from 1 by 2, each value once, over 5 rows from row 1, no upper bound.
-                dialog.FirstRadioButton.Checked = True
-                dialog.SeventhComboBox.Text = "1"
-                dialog.FourthComboBox.Text = "2"
-                dialog.EighthComboBox.SelectedIndex = 0
-                dialog.ThirdComboBox.Text = "1"
-                dialog.FirstComboBox.Text = "1"
-                dialog.FifthRadioButton.Checked = True
-                dialog.SixthComboBox.Text = "5"
-                dialog.SecondaryButton.PerformClick()
-                dialog.PrimaryButton.PerformClick()
-            End Sub
-        grd.ExecuteEditCommand(17)
+                d.FirstRadioButton.Checked = True
+                d.SeventhComboBox.Text = "1"
+                d.FourthComboBox.Text = "2"
+                d.EighthComboBox.SelectedIndex = 0
+                d.ThirdComboBox.Text = "1"
+                d.FifthRadioButton.Checked = True
+                d.SixthComboBox.Text = "5"
+            End Sub)
 
         ' The dialog named the variable the user stands in.
-        Assert.Equal(GlobalSettings.ColumnNames(2), target)
+        Assert.Equal("X2", target)
         ' 1, 1 + 2 = 3, 5, 7, 9 in rows 1 to 5 of variable 2; row 6 and variable 1 stay empty.
-        Assert.Equal({1.0, 3.0, 5.0, 7.0, 9.0}, Enumerable.Range(0, 5).Select(Function(r) CDbl(grd.Sheet.GetValue(r, 1))))
+        Assert.Equal({1.0, 3.0, 5.0, 7.0, 9.0}, Column(grd, 1, 5))
         Assert.Null(grd.Sheet.GetValue(5, 1))
         Assert.Null(grd.Sheet.GetValue(0, 0))
         Assert.True(grd.Menu_Edit_Undo.Enabled)
         ' The closed dialog is made again on the next use.
         Assert.NotSame(dialog, AppHost.Forms.GetSpreadFillDataForm())
     End Sub
+
+    ''' <summary>
+    ''' A series whose stop lies below its start counts down to the stop; a range of values is
+    ''' repeated as asked and cycles until the rows are filled.
+    ''' </summary>
+    <Fact>
+    Public Sub FillDialogCountsDownToTheStopAndCyclesARangeOfValues()
+        Dim grd As ZENDEZO.GrdFrm = NewSheet()
+        grd.Sheet.SetActiveCell(0, 2)
+        RunFill(grd,
+            Sub(d)
+                ' From 10 by 3 until 4: the step turns to -3, and floor(1 + |4 - 10| / 3) = 3 rows.
+                d.FirstRadioButton.Checked = True
+                d.SeventhComboBox.Text = "10"
+                d.FourthComboBox.Text = "3"
+                d.EighthComboBox.Text = "4"
+                d.ThirdComboBox.Text = "1"
+                d.FourthRadioButton.Checked = True
+            End Sub)
+        Assert.Equal({10.0, 7.0, 4.0}, Column(grd, 2, 3))
+        Assert.Null(grd.Sheet.GetValue(3, 2))
+
+        grd.Sheet.SetActiveCell(0, 3)
+        RunFill(grd,
+            Sub(d)
+                ' The values 1 to 2 by 0.5 (1, 1.5, 2), each twice, over 7 rows: the 7th starts again.
+                d.ThirdRadioButton.Checked = True
+                d.EighthRadioButton.Checked = True
+                d.TenthComboBox.Text = "1"
+                d.EleventhComboBox.Text = "2"
+                d.TwelfthComboBox.Text = "0.5"
+                d.ThirdComboBox.Text = "2"
+                d.FifthRadioButton.Checked = True
+                d.SixthComboBox.Text = "7"
+            End Sub)
+        Assert.Equal({1.0, 1.0, 1.5, 1.5, 2.0, 2.0, 1.0}, Column(grd, 3, 7))
+    End Sub
+
+    ''' <summary>
+    ''' A new 5-variable, 10-row sheet with its variables named X1 to X5. The start reads the size
+    ''' from the settings; the sheet's set-up names the variables from the string store and stops at
+    ''' the data window's images, which the blank store cannot name, so the test names them as a user
+    ''' would. The fill keeps the cells it replaces for its undo in the temporary folder.
+    ''' </summary>
+    Private Shared Function NewSheet() As ZENDEZO.GrdFrm
+        Dim grd As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
+        GlobalSettings.ChartHeight = 5
+        GlobalSettings.ChartLeft = 10
+        grd.ResetWorkbook()
+        grd.GrdFrmLoadedFlag = True
+        For i As Integer = 1 To 5
+            ProcDataHelpers.UpdateVariableCell(i, True, True, "X" & i, False, True)
+        Next
+        GlobalSettings.YAxisLabel = IO.Path.GetTempPath()
+        Values.PrimaryText = Globalization.CultureInfo.CurrentCulture.TextInfo.ListSeparator
+        Return grd
+    End Function
+
+    ''' <summary>Data > Fill: the user sets the dialog's choices from row 1, presses OK, then Cancel.</summary>
+    Private Shared Function RunFill(ByVal grd As ZENDEZO.GrdFrm, ByVal choose As Action(Of ZENDEZO.SpreadFillDataFrm)) As ZENDEZO.SpreadFillDataFrm
+        Dim dialog As ZENDEZO.SpreadFillDataFrm = AppHost.Forms.GetSpreadFillDataForm()
+        AddHandler dialog.Shown,
+            Sub()
+                choose(dialog)
+                dialog.FirstComboBox.Text = "1"
+                dialog.SecondaryButton.PerformClick()
+                dialog.PrimaryButton.PerformClick()
+            End Sub
+        grd.ExecuteEditCommand(17)
+        Return dialog
+    End Function
+
+    Private Shared Function Column(ByVal grd As ZENDEZO.GrdFrm, ByVal col As Integer, ByVal rows As Integer) As Double()
+        Return Enumerable.Range(0, rows).Select(Function(r) CDbl(grd.Sheet.GetValue(r, col))).ToArray()
+    End Function
 
 End Class
