@@ -33,6 +33,7 @@ Public Class DataToolsTests
         Assert.True(grd.Menu_Edit_Undo.Enabled)
         ' The closed dialog is made again on the next use.
         Assert.NotSame(dialog, AppHost.Forms.GetSpreadFillDataForm())
+        grd.Sheet.ClearRange(0, 0, grd.Sheet.RowCount, grd.Sheet.ColumnCount, True)
     End Sub
 
     ''' <summary>
@@ -42,7 +43,7 @@ Public Class DataToolsTests
     <Fact>
     Public Sub FillDialogCountsDownToTheStopAndCyclesARangeOfValues()
         Dim grd As ZENDEZO.GrdFrm = NewSheet()
-        grd.Sheet.SetActiveCell(0, 2)
+        grd.Sheet.SetActiveCell(0, 3)
         RunFill(grd,
             Sub(d)
                 ' From 10 by 3 until 4: the step turns to -3, and floor(1 + |4 - 10| / 3) = 3 rows.
@@ -53,10 +54,10 @@ Public Class DataToolsTests
                 d.ThirdComboBox.Text = "1"
                 d.FourthRadioButton.Checked = True
             End Sub)
-        Assert.Equal({10.0, 7.0, 4.0}, Column(grd, 2, 3))
-        Assert.Null(grd.Sheet.GetValue(3, 2))
+        Assert.Equal({10.0, 7.0, 4.0}, Column(grd, 3, 3))
+        Assert.Null(grd.Sheet.GetValue(3, 3))
 
-        grd.Sheet.SetActiveCell(0, 3)
+        grd.Sheet.SetActiveCell(0, 4)
         RunFill(grd,
             Sub(d)
                 ' The values 1 to 2 by 0.5 (1, 1.5, 2), each twice, over 7 rows: the 7th starts again.
@@ -69,7 +70,8 @@ Public Class DataToolsTests
                 d.FifthRadioButton.Checked = True
                 d.SixthComboBox.Text = "7"
             End Sub)
-        Assert.Equal({1.0, 1.0, 1.5, 1.5, 2.0, 2.0, 1.0}, Column(grd, 3, 7))
+        Assert.Equal({1.0, 1.0, 1.5, 1.5, 2.0, 2.0, 1.0}, Column(grd, 4, 7))
+        grd.Sheet.ClearRange(0, 0, grd.Sheet.RowCount, grd.Sheet.ColumnCount, True)
     End Sub
 
     ''' <summary>
@@ -84,6 +86,7 @@ Public Class DataToolsTests
         GlobalSettings.ChartLeft = 10
         grd.ResetWorkbook()
         grd.GrdFrmLoadedFlag = True
+        grd.Sheet.ClearRange(0, 0, grd.Sheet.RowCount, grd.Sheet.ColumnCount, True)
         For i As Integer = 1 To 5
             ProcDataHelpers.UpdateVariableCell(i, True, True, "X" & i, False, True)
         Next
