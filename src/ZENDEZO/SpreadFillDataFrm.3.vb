@@ -105,7 +105,7 @@ Partial Public NotInheritable Class SpreadFillDataFrm
 
     End Sub
 
-    Private Sub UpdateFillOptionVisibility(sender As Object, e As EventArgs)
+    Private Sub UpdateFillOptionVisibility(sender As Object, e As EventArgs) Handles FirstRadioButton.CheckedChanged, SecondRadioButton.CheckedChanged, ThirdRadioButton.CheckedChanged, SecondRadio.CheckedChanged
 
         ' CheckedChanged fires for both the radio being cleared and the one being set, so only the
         ' newly checked one runs this. A sender that is not a RadioButton throws here.
@@ -161,7 +161,7 @@ Partial Public NotInheritable Class SpreadFillDataFrm
         End If
     End Sub
 
-    Private Sub EnableGroupOneControls(sender As Object, e As EventArgs)
+    Private Sub EnableGroupOneControls(sender As Object, e As EventArgs) Handles SeventhRadioButton.CheckedChanged, EighthRadioButton.CheckedChanged
 
         ' Same guard as above, so the work runs once per change rather than once for each radio.
         If DirectCast(sender, RadioButton).Checked = True Then
@@ -176,7 +176,7 @@ Partial Public NotInheritable Class SpreadFillDataFrm
 
     End Sub
 
-    Private Sub EnableGroupTwoControls(sender As Object, e As EventArgs)
+    Private Sub EnableGroupTwoControls(sender As Object, e As EventArgs) Handles ThirdRadio.CheckedChanged, FourthRadio.CheckedChanged
 
         If DirectCast(sender, RadioButton).Checked = True Then
 
@@ -186,7 +186,7 @@ Partial Public NotInheritable Class SpreadFillDataFrm
 
     End Sub
 
-    Private Sub EnableGroupThreeControls(sender As Object, e As EventArgs)
+    Private Sub EnableGroupThreeControls(sender As Object, e As EventArgs) Handles FourthRadioButton.CheckedChanged, FifthRadioButton.CheckedChanged, SixthRadioButton.CheckedChanged, NinthRadioButton.CheckedChanged
 
         If DirectCast(sender, RadioButton).Checked = True Then
 
@@ -202,7 +202,7 @@ Partial Public NotInheritable Class SpreadFillDataFrm
 
     End Sub
 
-    Private Sub ValidateNumericOption(sender As Object, e As EventArgs)
+    Private Sub ValidateNumericOption(sender As Object, e As EventArgs) Handles EighthComboBox.TextChanged
 
         If FirstRadioButton.Checked = True Then
             If IsNumeric(EighthComboBox.Text) = True Then
