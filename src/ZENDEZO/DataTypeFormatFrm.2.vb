@@ -93,7 +93,7 @@ Partial Public NotInheritable Class DataTypeFormatFrm
     ''' set. The Checked test lets only the set one rebuild the list, so it is filled once per
     ''' change.
     ''' </summary>
-    Private Sub OnFormatRadioChecked(sender As System.Object, e As System.EventArgs)
+    Private Sub OnFormatRadioChecked(sender As System.Object, e As System.EventArgs) Handles RadioButton1.CheckedChanged, RadioButton2.CheckedChanged, RadioButton3.CheckedChanged
         If CType(sender, RadioButton).Checked = True Then
 
             ' If no radio is checked, the list and _currentDataType stay as they were.

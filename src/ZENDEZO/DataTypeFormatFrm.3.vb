@@ -9,7 +9,7 @@ Partial Public NotInheritable Class DataTypeFormatFrm
 	''' kind: slot 0 for RadioButton3, 1 for RadioButton2, 2 for RadioButton1, so _lastListIndices
 	''' needs at least three slots.
 	''' </summary>
-	Private Sub HandleSelectionChanged(sender As Object, e As EventArgs)
+	Private Sub HandleSelectionChanged(sender As Object, e As EventArgs) Handles ListBox2.SelectedIndexChanged
 		' Hide everything first so that switching formats never leaves an earlier format's options
 		' showing.
 		Panel2.Visible = False : CheckBox1.Visible = False : Panel1.Visible = False : Panel3.Visible = False : CheckBox3.Visible = False
@@ -61,7 +61,7 @@ Partial Public NotInheritable Class DataTypeFormatFrm
 		UpdateSamples()
 	End Sub
 
-	Private Sub ShowSelectedValue(sender As Object, e As EventArgs)
+	Private Sub ShowSelectedValue(sender As Object, e As EventArgs) Handles ListBox1.SelectedIndexChanged
 		Dim parts As String() : If RadioButton3.Checked Then
 			TextBox1.Text = CStr(ListBox1.SelectedItem) : Exit Sub
 		End If
@@ -71,7 +71,7 @@ Partial Public NotInheritable Class DataTypeFormatFrm
 		If RadioButton1.Checked Then SeriesModule.SplitByAnyChar(CStr(ListBox1.SelectedItem), StringTable.ReadString(279731), parts) : TextBox1.Text = parts(1)
 	End Sub
 
-	Private Sub ListViewSelectionChanged(sender As Object, e As EventArgs)
+	Private Sub ListViewSelectionChanged(sender As Object, e As EventArgs) Handles listViewFormatDate.SelectedIndexChanged
 		If listViewFormatDate.SelectedIndices Is Nothing Then Exit Sub
 		' Only a single selected row updates the label; none or several leave it unchanged.
 		If listViewFormatDate.SelectedIndices.Count <> 1 Then Exit Sub
@@ -112,7 +112,7 @@ L0:
 		itemText = listViewFormatDate.SelectedItems(0).Text : FormatNewLabel.Text = itemText : UpdateSamples()
 	End Sub
 
-	Private Sub OnRadioCheckedChanged(sender As Object, e As EventArgs)
+	Private Sub OnRadioCheckedChanged(sender As Object, e As EventArgs) Handles RadioButton4.CheckedChanged, RadioButton5.CheckedChanged, RadioButton6.CheckedChanged, RadioButton7.CheckedChanged, RadioButton8.CheckedChanged, RadioButton9.CheckedChanged, CheckBox1.CheckedChanged, CheckBox2.CheckedChanged, CheckBox3.CheckedChanged, CheckBox4.CheckedChanged, SpinBox1.ValueChanged, ComboBox1.SelectedIndexChanged, TextBox1.TextChanged
 		' Samples are refreshed only while _isUpdating is True. For radio buttons only the newly
 		' checked one refreshes, so one switch refreshes once, not twice.
 		If _isUpdating = False Then Exit Sub
