@@ -12,7 +12,7 @@ Partial Public NotInheritable Class DataTypeFormatFrm
 	Private Sub HandleSelectionChanged(sender As Object, e As EventArgs) Handles ListBox2.SelectedIndexChanged
 		' Hide everything first so that switching formats never leaves an earlier format's options
 		' showing.
-		Panel2.Visible = False : CheckBox1.Visible = False : Panel1.Visible = False : Panel3.Visible = False : CheckBox3.Visible = False
+		Panel2.Visible = False : CheckBox1.Visible = False : optionsPanel.Visible = False : Panel3.Visible = False : CheckBox3.Visible = False
 		CheckBox4.Visible = False : Panel4.Visible = False : Panel5.Visible = False : FormatDatePanel.Visible = False : Label5.Visible = False
 		Dim i As ListBox
 		Dim j As ListView
@@ -22,13 +22,13 @@ Partial Public NotInheritable Class DataTypeFormatFrm
 				Case 0
 					Label5.Location = Panel2.Location : Label5.Text = StringTable.ReadString(380468) : Label5.Visible = True
 				Case 1
-					Panel2.Visible = True : CheckBox1.Visible = True : Panel1.Visible = True
+					Panel2.Visible = True : CheckBox1.Visible = True : optionsPanel.Visible = True
 				Case 2
-					Panel3.Location = CheckBox1.Location : Panel3.Top -= 4 : Panel2.Visible = True : Panel1.Visible = True : Panel3.Visible = True
+					Panel3.Location = CheckBox1.Location : Panel3.Top -= 4 : Panel2.Visible = True : optionsPanel.Visible = True : Panel3.Visible = True
 				Case 3
-					CheckBox3.Left = CheckBox1.Left : Panel2.Visible = True : Panel1.Visible = True : CheckBox3.Visible = True
+					CheckBox3.Left = CheckBox1.Left : Panel2.Visible = True : optionsPanel.Visible = True : CheckBox3.Visible = True
 				Case 4
-					CheckBox4.Left = CheckBox1.Left : Panel2.Visible = True : Panel1.Visible = True : CheckBox4.Visible = True
+					CheckBox4.Left = CheckBox1.Left : Panel2.Visible = True : optionsPanel.Visible = True : CheckBox4.Visible = True
 				Case 5
 					Panel4.Top = Label1.Top : Panel4.Left = Panel2.Left : Panel4.Visible = True
 				Case 6

@@ -8,21 +8,8 @@ Public Class CorrespondenceTests
 
     <Fact>
     Public Sub FormatDialogSetsTheActiveColumnsNumberFormat()
-        ' What the start sets: the new sheet's size (5 variables, 10 rows), the culture's number
-        ' format, and the folder the undo snapshots are written to (read as YAxisLabel).
-        Dim grd As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
-        GlobalSettings.ChartHeight = 5
-        GlobalSettings.ChartLeft = 10
-        grd.ResetWorkbook()
-        grd.GrdFrmLoadedFlag = True
-        Values.NumberFormat = Globalization.CultureInfo.CurrentCulture.NumberFormat
-        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "FormatDialogTest")
-        GlobalSettings.YAxisLabel = IO.Directory.CreateDirectory(folder).FullName & IO.Path.DirectorySeparatorChar
-        ' Variable 2 is the active column.
-        grd.Sheet.SetActiveCell(0, 1)
-
-        Dim frm As ZENDEZO.DataTypeFormatFrm = AppHost.ActiveDataFactory.GetFormatForm()
-        frm.Show()
+        Dim grd As ZENDEZO.GrdFrm = Nothing
+        Dim frm As ZENDEZO.DataTypeFormatFrm = OpenFormatDialog(2, grd)
         ' The number type, the number style (second entry of its list), 3 decimal places, no
         ' thousands separator, negatives with a plain minus (the first negative style, preset).
         frm.RadioButton3.Checked = True
@@ -34,7 +21,45 @@ Public Class CorrespondenceTests
         Dim info As AppEnums.VarInfoType
         ProcDataHelpers.ReadVarInfoFromActiveSheet(AppEnums.SettingKey.Minus1, 2, info)
         Assert.Equal("0.000", info.Format)
-        IO.Directory.Delete(folder, True)
     End Sub
+
+    ''' <summary>
+    ''' Choosing the text type keeps the OK button on the dialog (the option panel the style list
+    ''' hides is not the button panel), and OK makes the column text: the kind the procedures read
+    ''' and the data window's cell type for the column.
+    ''' </summary>
+    <Fact>
+    Public Sub FormatDialogMakesTheActiveColumnText()
+        Dim grd As ZENDEZO.GrdFrm = Nothing
+        Dim frm As ZENDEZO.DataTypeFormatFrm = OpenFormatDialog(3, grd)
+        Assert.Equal(Values.DataKind.Primary, GlobalSettings.ProcedureRecords(3))
+        frm.RadioButton3.Checked = True
+        frm.RadioButton2.Checked = True
+        Assert.True(frm.btnOk.CanSelect)
+        frm.btnOk.PerformClick()
+
+        Assert.Equal(Values.DataKind.Secondary, GlobalSettings.ProcedureRecords(3))
+        Assert.IsType(Of AppEnums.FilterState)(grd.Sheet.Columns(2).CellType)
+    End Sub
+
+    ''' <summary>
+    ''' A new data sheet as the start makes it (5 variables, 10 rows, the culture's number format,
+    ''' the folder the undo snapshots go to, read as YAxisLabel), the given variable active, and
+    ''' the format dialog opened on it.
+    ''' </summary>
+    Private Function OpenFormatDialog(ByVal variable As Integer, ByRef grd As ZENDEZO.GrdFrm) As ZENDEZO.DataTypeFormatFrm
+        grd = AppHost.Forms.GetGrdForm()
+        GlobalSettings.ChartHeight = 5
+        GlobalSettings.ChartLeft = 10
+        grd.ResetWorkbook()
+        grd.GrdFrmLoadedFlag = True
+        Values.NumberFormat = Globalization.CultureInfo.CurrentCulture.NumberFormat
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "FormatDialogTest")
+        GlobalSettings.YAxisLabel = IO.Directory.CreateDirectory(folder).FullName & IO.Path.DirectorySeparatorChar
+        grd.Sheet.SetActiveCell(0, variable - 1)
+        Dim frm As ZENDEZO.DataTypeFormatFrm = AppHost.ActiveDataFactory.GetFormatForm()
+        frm.Show()
+        Return frm
+    End Function
 
 End Class
