@@ -9,10 +9,10 @@ Partial Public NotInheritable Class DataTypeFormatFrm
 	''' kind: slot 0 for RadioButton3, 1 for RadioButton2, 2 for RadioButton1, so _lastListIndices
 	''' needs at least three slots.
 	''' </summary>
-	Private Sub HandleSelectionChanged(sender As Object, e As EventArgs)
+	Private Sub HandleSelectionChanged(sender As Object, e As EventArgs) Handles ListBox2.SelectedIndexChanged
 		' Hide everything first so that switching formats never leaves an earlier format's options
 		' showing.
-		Panel2.Visible = False : CheckBox1.Visible = False : Panel1.Visible = False : Panel3.Visible = False : CheckBox3.Visible = False
+		Panel2.Visible = False : CheckBox1.Visible = False : optionsPanel.Visible = False : Panel3.Visible = False : CheckBox3.Visible = False
 		CheckBox4.Visible = False : Panel4.Visible = False : Panel5.Visible = False : FormatDatePanel.Visible = False : Label5.Visible = False
 		Dim i As ListBox
 		Dim j As ListView
@@ -22,13 +22,13 @@ Partial Public NotInheritable Class DataTypeFormatFrm
 				Case 0
 					Label5.Location = Panel2.Location : Label5.Text = StringTable.ReadString(380468) : Label5.Visible = True
 				Case 1
-					Panel2.Visible = True : CheckBox1.Visible = True : Panel1.Visible = True
+					Panel2.Visible = True : CheckBox1.Visible = True : optionsPanel.Visible = True
 				Case 2
-					Panel3.Location = CheckBox1.Location : Panel3.Top -= 4 : Panel2.Visible = True : Panel1.Visible = True : Panel3.Visible = True
+					Panel3.Location = CheckBox1.Location : Panel3.Top -= 4 : Panel2.Visible = True : optionsPanel.Visible = True : Panel3.Visible = True
 				Case 3
-					CheckBox3.Left = CheckBox1.Left : Panel2.Visible = True : Panel1.Visible = True : CheckBox3.Visible = True
+					CheckBox3.Left = CheckBox1.Left : Panel2.Visible = True : optionsPanel.Visible = True : CheckBox3.Visible = True
 				Case 4
-					CheckBox4.Left = CheckBox1.Left : Panel2.Visible = True : Panel1.Visible = True : CheckBox4.Visible = True
+					CheckBox4.Left = CheckBox1.Left : Panel2.Visible = True : optionsPanel.Visible = True : CheckBox4.Visible = True
 				Case 5
 					Panel4.Top = Label1.Top : Panel4.Left = Panel2.Left : Panel4.Visible = True
 				Case 6
@@ -61,7 +61,7 @@ Partial Public NotInheritable Class DataTypeFormatFrm
 		UpdateSamples()
 	End Sub
 
-	Private Sub ShowSelectedValue(sender As Object, e As EventArgs)
+	Private Sub ShowSelectedValue(sender As Object, e As EventArgs) Handles ListBox1.SelectedIndexChanged
 		Dim parts As String() : If RadioButton3.Checked Then
 			TextBox1.Text = CStr(ListBox1.SelectedItem) : Exit Sub
 		End If
@@ -71,7 +71,7 @@ Partial Public NotInheritable Class DataTypeFormatFrm
 		If RadioButton1.Checked Then SeriesModule.SplitByAnyChar(CStr(ListBox1.SelectedItem), StringTable.ReadString(279731), parts) : TextBox1.Text = parts(1)
 	End Sub
 
-	Private Sub ListViewSelectionChanged(sender As Object, e As EventArgs)
+	Private Sub ListViewSelectionChanged(sender As Object, e As EventArgs) Handles listViewFormatDate.SelectedIndexChanged
 		If listViewFormatDate.SelectedIndices Is Nothing Then Exit Sub
 		' Only a single selected row updates the label; none or several leave it unchanged.
 		If listViewFormatDate.SelectedIndices.Count <> 1 Then Exit Sub
@@ -112,7 +112,7 @@ L0:
 		itemText = listViewFormatDate.SelectedItems(0).Text : FormatNewLabel.Text = itemText : UpdateSamples()
 	End Sub
 
-	Private Sub OnRadioCheckedChanged(sender As Object, e As EventArgs)
+	Private Sub OnRadioCheckedChanged(sender As Object, e As EventArgs) Handles RadioButton4.CheckedChanged, RadioButton5.CheckedChanged, RadioButton6.CheckedChanged, RadioButton7.CheckedChanged, RadioButton8.CheckedChanged, RadioButton9.CheckedChanged, CheckBox1.CheckedChanged, CheckBox2.CheckedChanged, CheckBox3.CheckedChanged, CheckBox4.CheckedChanged, SpinBox1.ValueChanged, ComboBox1.SelectedIndexChanged, TextBox1.TextChanged
 		' Samples are refreshed only while _isUpdating is True. For radio buttons only the newly
 		' checked one refreshes, so one switch refreshes once, not twice.
 		If _isUpdating = False Then Exit Sub
