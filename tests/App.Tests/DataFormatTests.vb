@@ -4,7 +4,7 @@
 ''' number type, the number style and its decimal places for the active column and presses OK, and
 ''' the column's variable information in the data window holds the new format.
 ''' </summary>
-Public Class CorrespondenceTests
+Public Class DataFormatTests
 
     <Fact>
     Public Sub FormatDialogSetsTheActiveColumnsNumberFormat()
