@@ -27,6 +27,9 @@ Namespace Reporting
             GlobalSettings.CurrentUserInfo.BaseDpiY = 120.0F
             GlobalSettings.CurrentUserInfo.DpiX = AppHost.Forms.GetPanelForm().CreateGraphics().DpiX
             GlobalSettings.CurrentUserInfo.DpiY = AppHost.Forms.GetPanelForm().CreateGraphics().DpiY
+            ' The screen's units per inch, by which ChartHelpers turns measured pixels into inches and twips.
+            GlobalSettings.CurrentUserInfo.ScreenTwipsPerInchX = GlobalSettings.CurrentUserInfo.DpiX
+            GlobalSettings.CurrentUserInfo.ScreenTwipsPerInchY = GlobalSettings.CurrentUserInfo.DpiY
             ' This is 1.03 times the ratio to the 120-DPI base. At 96 DPI it gives 1.03 * 96 / 120
             ' = 0.824, and at 144 DPI it gives 1.236.
             GlobalSettings.CurrentUserInfo.ScaleX = 1.03 * GlobalSettings.CurrentUserInfo.DpiX / GlobalSettings.CurrentUserInfo.BaseDpiX
