@@ -21,18 +21,10 @@ Public Class RankTestTests
         PrepareStart()
         TypeColumns({12, 9, 14, 13, 15}, {10, 10, 10, 10, 10})
 
-        ' The slots procedure 21's entry reads: the pair of columns 1 and 2 (85, 86), the hypothesized
-        ' difference 0 (87) and quantile proportion 0.5 (88), alpha 0.05 (89 and 165), 95% limits
-        ' (151), all three alternatives (158 = 3), the t-test section (160) and the rank-test
-        ' section (166) with its exact-probability rows (30); no plots.
-        Dim panel As ZENDEZO.PanelFrm = NewPanel(172)
-        panel.PanelObjects(85).V(0) = "1"
-        panel.PanelObjects(86).V(0) = "2"
-        panel.PanelObjects(87).V(0) = "0"
-        panel.PanelObjects(88).V(0) = "0.5"
-        panel.PanelObjects(89).V(0) = "0.05"
-        panel.PanelObjects(151).V(0) = "95"
-        panel.PanelObjects(165).V(0) = "0.05"
+        ' The slots procedure 21's entry reads (PairedPanel), with all three alternatives (158 = 3),
+        ' the t-test section (160) and the rank-test section (166) with its exact-probability rows
+        ' (30).
+        Dim panel As ZENDEZO.PanelFrm = PairedPanel()
         panel.PanelObjects(158).V(0) = 3
         panel.PanelObjects(160).V(0) = 1
         panel.PanelObjects(166).V(0) = 1
@@ -55,6 +47,44 @@ Public Class RankTestTests
         Assert.Contains("00.125", report)
         Assert.Contains("00.96875", report)
         Assert.Contains("00.0625", report)
+    End Sub
+
+    <Fact>
+    Public Sub SignedRankDropsZerosAndSharesTiedRanksAndSignTestCountsSides()
+        ' X = 10, 11, 9, 12, 13 against Z = 10 gives 0, 1, -1, 2, 3. The zero is dropped (1 zero),
+        ' leaving n = 4 with |d| = 1, 1, 2, 3: the tied pair shares rank 1.5, so W+ = 1.5 + 3 + 4 =
+        ' 8.5 against a mean of 4 * 5 / 4 = 5. One tie set of 2 gives multiplicity 2^3 - 2 = 6 and
+        ' the standard deviation Sqrt(4 * 5 * 9 / 24 - 6 / 48) = Sqrt(7.375) = 2.715695. With a tie
+        ' set there is no exact probability. z = 3.5 / 2.715695 = 1.288804, both tails
+        ' 2 * (1 - Phi(1.288804)) = 0.197466; with the continuity correction z = 3 / 2.715695 =
+        ' 1.104690, both tails 0.269294. The sign test counts 1 value below 0 and 3 above; at
+        ' p = 0.5, P(X <= 1) = 5/16 = 0.3125, P(X >= 1) = 15/16 = 0.9375 and both 0.625.
+        PrepareStart()
+        TypeColumns({10, 11, 9, 12, 13}, {10, 10, 10, 10, 10})
+
+        ' The two-sided alternative (158 = 0), the sign-test section (93) and the rank-test section
+        ' (166) with its exact, normal and corrected rows (30, 31, 32).
+        Dim panel As ZENDEZO.PanelFrm = PairedPanel()
+        panel.PanelObjects(93).V(0) = 1
+        panel.PanelObjects(166).V(0) = 1
+        panel.PanelObjects(30).V(0) = 1
+        panel.PanelObjects(31).V(0) = 1
+        panel.PanelObjects(32).V(0) = 1
+
+        Dim procId As Integer = 21
+        Dim newProc As New ReportBuilder4
+        newProc.LoadReport(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        ' Side by side: the hypothesized 0, proportion 0.5, 1 below, 3 above and the probabilities
+        ' both, upper, lower; W+, its mean and standard deviation, zeros, tie sets, multiplicity;
+        ' the exact row's hypothesized 0 with its probability blank; z and its probability, then
+        ' the corrected z and its probability.
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("00.5130.6250.31250.9375", report)
+        Assert.Contains("8.552.715695116", report)
+        Assert.Matches("01\.288804\d*0\.197466", report)
+        Assert.Matches("01\.104689\d*0\.269294", report)
     End Sub
 
     <Fact>
@@ -127,6 +157,23 @@ Public Class RankTestTests
             If second IsNot Nothing Then grid.Sheet.SetValue(row, 1, second(row))
         Next
     End Sub
+
+    ''' <summary>
+    ''' The slots procedure 21's entry reads: the pair of columns 1 and 2 (85, 86), the
+    ''' hypothesized difference 0 (87) and quantile proportion 0.5 (88), alpha 0.05 (89 and 165)
+    ''' and 95% limits (151); no section and no plot yet.
+    ''' </summary>
+    Private Shared Function PairedPanel() As ZENDEZO.PanelFrm
+        Dim panel As ZENDEZO.PanelFrm = NewPanel(172)
+        panel.PanelObjects(85).V(0) = "1"
+        panel.PanelObjects(86).V(0) = "2"
+        panel.PanelObjects(87).V(0) = "0"
+        panel.PanelObjects(88).V(0) = "0.5"
+        panel.PanelObjects(89).V(0) = "0.05"
+        panel.PanelObjects(151).V(0) = "95"
+        panel.PanelObjects(165).V(0) = "0.05"
+        Return panel
+    End Function
 
     Private Shared Function NewPanel(ByVal lastSlot As Integer) As ZENDEZO.PanelFrm
         Dim panel As New ZENDEZO.PanelFrm
