@@ -75,8 +75,8 @@ Partial NotInheritable Class Symbol3DFrm
     Friend WithEvents Panel8 As RenlevoControls.PanelNC
     Friend WithEvents Panel10 As RenlevoControls.PanelNC
     Friend WithEvents Panel11 As RenlevoControls.PanelNC
-    Friend WithEvents PanelHeadingUnderlineTop1 As RenlevoControls.PanelNC
-    Friend WithEvents PanelHeadingUnderlineTop2 As RenlevoControls.PanelNC
+    Friend WithEvents PanelHeadingUnderlineTop1 As RenlevoControls.PanelHeadingUnderlineTop
+    Friend WithEvents PanelHeadingUnderlineTop2 As RenlevoControls.PanelHeadingUnderlineTop
     Friend WithEvents Panel4 As RenlevoControls.PanelNC
     Friend WithEvents PictureBox2 As RenlevoControls.PictureBoxNC
     Friend WithEvents Label5 As RenlevoControls.LabelNC
@@ -123,8 +123,8 @@ Partial NotInheritable Class Symbol3DFrm
         Me.Panel8 = New RenlevoControls.PanelNC()
         Me.Panel10 = New RenlevoControls.PanelNC()
         Me.Panel11 = New RenlevoControls.PanelNC()
-        Me.PanelHeadingUnderlineTop1 = New RenlevoControls.PanelNC()
-        Me.PanelHeadingUnderlineTop2 = New RenlevoControls.PanelNC()
+        Me.PanelHeadingUnderlineTop1 = New RenlevoControls.PanelHeadingUnderlineTop()
+        Me.PanelHeadingUnderlineTop2 = New RenlevoControls.PanelHeadingUnderlineTop()
         Me.Panel4 = New RenlevoControls.PanelNC()
         Me.PictureBox2 = New RenlevoControls.PictureBoxNC()
         Me.Label5 = New RenlevoControls.LabelNC()
@@ -255,12 +255,15 @@ Partial NotInheritable Class Symbol3DFrm
         '
         Me.SpinBox1.Name = "SpinBox1"
         Me.SpinBox1.Location = New System.Drawing.Point(160, 70)
+        Me.SpinBox1.Maximum = New Decimal(New Integer() {5000, 0, 0, 0})
+        Me.SpinBox1.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
         Me.Controls.Add(Me.SpinBox1)
         '
         'SpinBox2
         '
         Me.SpinBox2.Name = "SpinBox2"
         Me.SpinBox2.Location = New System.Drawing.Point(160, 100)
+        Me.SpinBox2.Maximum = New Decimal(New Integer() {10, 0, 0, 0})
         Me.Controls.Add(Me.SpinBox2)
         '
         'SpinBox4

@@ -1,0 +1,51 @@
+''' <summary>
+''' The 3D surface plot's data-symbol button opens the 3D symbol dialog the way the plot opens it
+''' (AxisHelper.ShowSymbol3DFormForButtonIndex with the plot's DataSymbols and form type); the user
+''' picks a shape and a fill colour in the buttons' windows, sets the size and the border width and presses OK,
+''' and the plot's data symbol carries the choice.
+''' </summary>
+Public Class FormatDialogTests
+
+    <Fact>
+    Public Sub SymbolDialogOkGivesThePlotsDataSymbolTheChosenShapeSizeAndBorder()
+        StartSymbolTables()
+        Dim plot As ZENDEZO.SurfacePlot3DFrm = AppHost.ActiveDataFactory.GetSurfacePlot3DFrm()
+        ReDim plot.SurfacePlot.DataSymbols.Group(0)
+        plot.SurfacePlot.DataSymbols.Grp = 0
+        AxisHelper.ConfigureSymbol(plot.SurfacePlot.DataSymbols.Group(0), ZENDEZO.Enums._SymbolShapes.Circle, System.Drawing.Color.Red)
+        Dim button As System.Windows.Forms.Button = New RenlevoControls.SplitButton With {.Image = New System.Drawing.Bitmap(24, 24)}
+        Dim dialog As ZENDEZO.Symbol3DFrm = AppHost.Forms.Symbol3DFrm
+        AddHandler dialog.Shown,
+            Sub()
+                ' The third picture of the shape window is ShapeValues(3) = -4, the square.
+                dialog.DropDownButton1.PerformClick()
+                Dim pick As System.Windows.Forms.Button = dialog.DropDownButton1.DDWT.Controls.OfType(Of System.Windows.Forms.Button)().First(Function(b) Equals(b.Tag, 3))
+                pick.PerformClick()
+                ' The fill button's arrow drops its colour window; the 16th colour is -14746112
+                ' (&HFF20FF00, green 32, 255, 0) in the start's colour list.
+                dialog.SplitButton2.ShowWindow()
+                dialog.SplitButton2.DDWT.Controls.OfType(Of System.Windows.Forms.Button)().First(Function(b) Equals(b.Tag, 16)).PerformClick()
+                dialog.SpinBox1.Value = 150
+                dialog.SpinBox2.Value = 2
+                dialog.Button1.PerformClick()
+            End Sub
+        AxisHelper.ShowSymbol3DFormForButtonIndex("", button, plot.SurfacePlot.DataSymbols, ZENDEZO.Enums._FormType.SurfacePlot3DFrm)
+
+        Dim chosen As LegendStructures.SymbolStructure = plot.SurfacePlot.DataSymbols.Group(0)
+        Assert.Equal(CInt(ZENDEZO.Enums._SymbolShapes.Square), chosen.Shape.Value)
+        Assert.Equal(150.0F, chosen.PcntSize)
+        Assert.Equal(2.0F, chosen.BorderWidth)
+        Assert.Equal(-14746112, chosen.Fill.SolidColor.ToArgb())
+    End Sub
+
+    ''' <summary>The start's settings of symbols, colours and fills (RunStartup, behind LoadSpreadSkins).</summary>
+    Private Shared Sub StartSymbolTables()
+        GlobalSettings.ChartDimension.SetDefaults()
+        NumberParser2.SetDefaultStyles()
+        PlotRenderer3.BuildSymbolTables()
+        GlobalSettings.DefaultGraphicsStyle.Initialize()
+        NumberParser2.InitializeCodeTables()
+        NumberParser2.InitializeSymbolTables()
+    End Sub
+
+End Class
