@@ -38,6 +38,40 @@ Public Class FormatDialogTests
         Assert.Equal(-14746112, chosen.Fill.SolidColor.ToArgb())
     End Sub
 
+    ''' <summary>
+    ''' The symbol format dialog's change-all button opens the same dialog in change-all mode
+    ''' (AxisHelper.ShowSymbol3DFormForImages): only the ticked properties reach groups 1 to
+    ''' DefaultStartIndex; unticked ones and group 0 keep their own values.
+    ''' </summary>
+    <Fact>
+    Public Sub ChangeAllGivesEveryGroupOnlyTheTickedProperty()
+        StartSymbolTables()
+        Dim last As Integer = GlobalSettings.DefaultStartIndex
+        Dim groups As LegendStructures.SymbolGroupsStructure
+        ReDim groups.Group(last)
+        Dim buttons(last) As RenlevoControls.SplitButton
+        For g As Integer = 0 To last
+            AxisHelper.ConfigureSymbol(groups.Group(g), ZENDEZO.Enums._SymbolShapes.Circle, System.Drawing.Color.Red)
+            buttons(g) = New RenlevoControls.SplitButton With {.Image = New System.Drawing.Bitmap(24, 24)}
+        Next
+        Dim fills As LegendStructures.FillGroupsStructure
+        Dim dialog As ZENDEZO.Symbol3DFrm = AppHost.Forms.Symbol3DFrm
+        AddHandler dialog.Shown,
+            Sub()
+                ' Size ticked and set to 150; the change-all symbol's own shape (XYPoint) stays unticked.
+                dialog.CheckBox3.Checked = True
+                dialog.SpinBox1.Value = 150
+                dialog.Button1.PerformClick()
+            End Sub
+        AxisHelper.ShowSymbol3DFormForImages("", buttons, groups, "", fills, False, ZENDEZO.Enums._FormType.SymbolFormatFrm)
+
+        For Each g As Integer In {1, 50, last}
+            Assert.Equal(150.0F, groups.Group(g).PcntSize)
+            Assert.Equal(CInt(ZENDEZO.Enums._SymbolShapes.Circle), groups.Group(g).Shape.Value)
+        Next
+        Assert.Equal(100.0F, groups.Group(0).PcntSize)
+    End Sub
+
     ''' <summary>The start's settings of symbols, colours and fills (RunStartup, behind LoadSpreadSkins).</summary>
     Private Shared Sub StartSymbolTables()
         GlobalSettings.ChartDimension.SetDefaults()
