@@ -146,8 +146,8 @@ Partial Public NotInheritable Class Symbol3DFrm
                 Case DropDownButton1.Name
                     ' Menu items are zero-based while the shape table is read one position higher:
                     ' the first item (index 0) reads entry 1.
-                    _symbol.Shape.Value = GlobalSettings.PrimaryCodeTable.ShapeValues(DropDownButton1.SelectedIndex + 1)
-                    _defaultSymbol.Shape.Value = GlobalSettings.PrimaryCodeTable.ShapeValues(DropDownButton1.SelectedIndex + 1)
+                    _symbol.Shape.Value = GlobalSettings.SubtitleTextFormat.ShapeValues(DropDownButton1.SelectedIndex + 1)
+                    _defaultSymbol.Shape.Value = GlobalSettings.SubtitleTextFormat.ShapeValues(DropDownButton1.SelectedIndex + 1)
                     PlotRenderer3.ApplySymbolToButton(DropDownButton1, _defaultSymbol)
 
                     ' _symbol is then given its own copy of the shape, so it does not share one

@@ -17,7 +17,8 @@ Public Class FormatDialogTests
         Dim dialog As ZENDEZO.Symbol3DFrm = AppHost.Forms.Symbol3DFrm
         AddHandler dialog.Shown,
             Sub()
-                ' The third picture of the shape window is ShapeValues(3) = -4, the square.
+                ' The shape window shows the start's four 3D shapes (-3, -4, -6, -8); its third picture
+                ' is -6, the upward triangle.
                 dialog.DropDownButton1.PerformClick()
                 Dim pick As System.Windows.Forms.Button = dialog.DropDownButton1.DDWT.Controls.OfType(Of System.Windows.Forms.Button)().First(Function(b) Equals(b.Tag, 3))
                 pick.PerformClick()
@@ -32,7 +33,7 @@ Public Class FormatDialogTests
         AxisHelper.ShowSymbol3DFormForButtonIndex("", button, plot.SurfacePlot.DataSymbols, ZENDEZO.Enums._FormType.SurfacePlot3DFrm)
 
         Dim chosen As LegendStructures.SymbolStructure = plot.SurfacePlot.DataSymbols.Group(0)
-        Assert.Equal(CInt(ZENDEZO.Enums._SymbolShapes.Square), chosen.Shape.Value)
+        Assert.Equal(CInt(ZENDEZO.Enums._SymbolShapes.TriangleUp), chosen.Shape.Value)
         Assert.Equal(150.0F, chosen.PcntSize)
         Assert.Equal(2.0F, chosen.BorderWidth)
         Assert.Equal(-14746112, chosen.Fill.SolidColor.ToArgb())
