@@ -1,0 +1,70 @@
+Imports System.Reflection
+
+''' <summary>
+''' The forest-plot dialog (ForestPlotFrm): its add buttons for extra lines and extra symbol groups
+''' grow the plot's settings and list the new entries, numbered, in the dialog's lists.
+''' </summary>
+Public Class PlotSettingsTests
+
+    <Fact>
+    Public Sub ForestPlotAddButtonsListTheLinesAndSymbolGroupsNumbered()
+        Dim frm As ZENDEZO.ForestPlotFrm = AppHost.Forms.GetForestPlotForm()
+        Try
+            ' What Load sets for a blank plot (PlotStructure.Initialize). Under the blank string
+            ' store Initialize stops at the bar defaults' number format (StrDup of an empty store
+            ' string), after the axes; the line, legend and extra-symbol defaults it sets after
+            ' that are set here as it sets them.
+            ' What the start sets before any plot: number format, default colours, fills, lines, symbols.
+            Values.NumberFormat = Globalization.CultureInfo.CurrentCulture.NumberFormat
+            GlobalSettings.DefaultMargin.Initialize(0)
+            GlobalSettings.DefaultPadding.Reset()
+            GlobalSettings.TitleAlignment.ResetLines()
+            GlobalSettings.PageDimension.FillSymbols()
+            Try
+                frm.PlotStructure.Initialize(frm.FormKind)
+            Catch ex As ArgumentException
+            End Try
+            With frm.PlotStructure
+                .ExtraSymbols.Initialize(1, ZENDEZO.Enums._ObjectNumType.One, ZENDEZO.Enums._ObjectFormatSource.SingleBase, 1, Drawing.Color.Red, 100, 0, 140, 80)
+                .Legend.NumVLab = 1
+                ReDim .Legend.ValueLabels2(1)
+                .Legend.NumSLab = 1
+                ReDim .Legend.SymbolLabels(1)
+                For i As Integer = 0 To 1
+                    PlotRenderer3.ConfigureLegendGroup(3, i, .Legend.ValueLabels2(i))
+                    PlotRenderer3.ConfigureLegendGroup(4, i, .Legend.SymbolLabels(i))
+                Next
+                .NumLines = 1
+                ReDim .Line(1)
+                .Line(1).Configure(0, 1, 2, 0, 0, 1, 1, Drawing.Color.Red, "", "", "", "")
+            End With
+            ' Load ends by marking the dialog set up (_isInitialized2), and its option panels hand
+            ' each add button's click to ChartOptionClick; both are private, so reached here by name.
+            Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+            GetType(ZENDEZO.ForestPlotFrm).GetField("_isInitialized2", flags).SetValue(frm, True)
+            Dim click As MethodInfo = GetType(ZENDEZO.ForestPlotFrm).GetMethod("ChartOptionClick", flags)
+
+            ' Two clicks on "add line": the one default line plus two gives lines 1, 2, 3, each
+            ' listed as the store's line prefix (c_NL, blank here) and its number; the default line
+            ' starts off (Active 0), the added ones on, so only rows 1 and 2 are checked; the new
+            ' last line (row 2) is selected.
+            click.Invoke(frm, {frm.ForestButtonTwo, EventArgs.Empty})
+            click.Invoke(frm, {frm.ForestButtonTwo, EventArgs.Empty})
+            Dim lines As Windows.Forms.CheckedListBox = frm.GetCheckedListBox20()
+            Assert.Equal(New Object() {RenlevoControls.c_NL & "1", RenlevoControls.c_NL & "2", RenlevoControls.c_NL & "3"}, lines.Items.Cast(Of Object).ToArray())
+            Assert.Equal(New Boolean() {False, True, True}, {lines.GetItemChecked(0), lines.GetItemChecked(1), lines.GetItemChecked(2)})
+            Assert.Equal(2, lines.SelectedIndex)
+
+            ' One click on "add symbol group": groups 1 and 2, listed with the group prefix (c_NS),
+            ' the new one checked.
+            click.Invoke(frm, {frm.Button032, EventArgs.Empty})
+            Dim groups As Windows.Forms.CheckedListBox = frm.GetCheckedListBox21()
+            Assert.Equal(New Object() {RenlevoControls.c_NS & "1", RenlevoControls.c_NS & "2"}, groups.Items.Cast(Of Object).ToArray())
+            Assert.True(groups.GetItemChecked(1))
+            Assert.Equal(2, frm.PlotStructure.ExtraSymbols.NumRefs)
+        Finally
+            frm.Dispose()
+        End Try
+    End Sub
+
+End Class
