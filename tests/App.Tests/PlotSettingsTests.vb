@@ -51,20 +51,35 @@ Public Class PlotSettingsTests
             click.Invoke(frm, {frm.ForestButtonTwo, EventArgs.Empty})
             click.Invoke(frm, {frm.ForestButtonTwo, EventArgs.Empty})
             Dim lines As Windows.Forms.CheckedListBox = frm.GetCheckedListBox20()
-            Assert.Equal(New Object() {RenlevoControls.c_NL & "1", RenlevoControls.c_NL & "2", RenlevoControls.c_NL & "3"}, lines.Items.Cast(Of Object).ToArray())
+            Assert.Equal(New String() {RenlevoControls.c_NL & "1", RenlevoControls.c_NL & "2", RenlevoControls.c_NL & "3"}, Listed(lines))
             Assert.Equal(New Boolean() {False, True, True}, {lines.GetItemChecked(0), lines.GetItemChecked(1), lines.GetItemChecked(2)})
             Assert.Equal(2, lines.SelectedIndex)
+            ' "Remove line" takes out the selected row's line: with row 0 (the unchecked default
+            ' line) selected, lines 2 and 3 are left and renumbered 1 and 2, both checked.
+            lines.SelectedIndex = 0
+            click.Invoke(frm, {frm.ButtonSlot9, EventArgs.Empty})
+            Assert.Equal(New String() {RenlevoControls.c_NL & "1", RenlevoControls.c_NL & "2"}, Listed(lines))
+            Assert.Equal(New Boolean() {True, True}, {lines.GetItemChecked(0), lines.GetItemChecked(1)})
 
             ' One click on "add symbol group": groups 1 and 2, listed with the group prefix (c_NS),
             ' the new one checked.
             click.Invoke(frm, {frm.Button032, EventArgs.Empty})
             Dim groups As Windows.Forms.CheckedListBox = frm.GetCheckedListBox21()
-            Assert.Equal(New Object() {RenlevoControls.c_NS & "1", RenlevoControls.c_NS & "2"}, groups.Items.Cast(Of Object).ToArray())
+            Assert.Equal(New String() {RenlevoControls.c_NS & "1", RenlevoControls.c_NS & "2"}, Listed(groups))
             Assert.True(groups.GetItemChecked(1))
             Assert.Equal(2, frm.PlotStructure.ExtraSymbols.NumRefs)
         Finally
             frm.Dispose()
         End Try
     End Sub
+
+    ''' <summary>The entries a list shows, top to bottom.</summary>
+    Private Shared Function Listed(ByVal list As Windows.Forms.CheckedListBox) As String()
+        Dim shown(list.Items.Count - 1) As String
+        For row As Integer = 0 To shown.Length - 1
+            shown(row) = CStr(list.Items(row))
+        Next
+        Return shown
+    End Function
 
 End Class
