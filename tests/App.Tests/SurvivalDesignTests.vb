@@ -1,0 +1,94 @@
+''' <summary>
+''' The group-sequential non-inferiority design of two survival curves (procedure 510,
+''' GSTwoSurvNI, as PanelFrm dispatches it): the procedure window's panel giving two looks, the
+''' planned hazard rates, subjects, accrual and study time, and the data window holding the look
+''' times and each subject's group, event, entry and exit; the report window showing the design's
+''' maximum information and the first look's events, hazard rates, their difference and z.
+''' </summary>
+Public Class SurvivalDesignTests
+
+    <Fact>
+    Public Sub TwoSurvivalCurvesDesignReportsInformationAndFirstLookRates()
+        ' The plan: hazard 0.1 in both groups, 100 subjects a group entering evenly over 12
+        ' months (50 % accrued at mid-accrual), study end 24. A subject's chance of an event by the
+        ' end is P = 1 - (e^-1.2 - e^-2.4) / 1.2 = 0.8246031, so the maximum information of the
+        ' hazard difference is 1 / (2 * 0.1^2 / (100 P)) = 4123.015589.
+        ' Look 1 at month 12 (the one look with data): group 1 enters at 0, 1, 2, 3 and leaves at
+        ' 4 (event), 20 (censored), 8 (event), 20 (censored): exposure to 12 is 4 + 11 + 6 + 9 = 30,
+        ' 2 events, rate 0.0666667; group 2 leaves at 6, 20, 10, 20: exposure 6 + 11 + 8 + 9 = 34,
+        ' rate 2 / 34 = 0.0588235. Difference 0.0078431, error Sqrt(2 / 30^2 + 2 / 34^2) = 0.0628675,
+        ' z = 0.1247566. The look's information 1 / (0.1^2 / 2 + 0.1^2 / 2) = 100 is 0.0242541 of
+        ' the maximum.
+        GlobalSettings.FirstRowIndex = 10
+        ReDim GlobalSettings.UpdateMessages(1000)
+        GlobalSettings.PlotTop = -12
+        GlobalSettings.PlotRatio = 10 ^ GlobalSettings.PlotTop
+        GlobalSettings.CurrentTextLine.Font.FontName = System.Drawing.SystemFonts.DefaultFont.Name
+        GlobalSettings.CurrentTextLine.Font.Size = 10
+        Dim grid As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
+        grid.WorkBooks_Init()
+        grid.Sheet.ClearRange(0, 0, grid.Sheet.RowCount, grid.Sheet.ColumnCount, True)
+        ' Column 1 the look times; a row a subject: group (2), event (3), entry (4), exit (5).
+        Dim subjects(,) As Double = {{1, 1, 0, 4}, {1, 0, 1, 20}, {1, 1, 2, 8}, {1, 0, 3, 20},
+                                     {2, 1, 0, 6}, {2, 0, 1, 20}, {2, 1, 2, 10}, {2, 0, 3, 20}}
+        grid.Sheet.SetValue(0, 0, 12.0)
+        For row As Integer = 0 To 7
+            For col As Integer = 0 To 3
+                grid.Sheet.SetValue(row, col + 1, subjects(row, col))
+            Next
+        Next
+        GlobalSettings.LastOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opStandardPrint, 0)
+        GlobalSettings.ActiveOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opGenerateOutput, 0)
+        GlobalSettings.IsProbabilityCalculated = True
+
+        ' The slots its entry reads: look times in column 1 (121), groups in 2 (126), events in 3
+        ' (63), entry and exit in 4 and 5 (334, 335); 2 looks (54), 1 with data (337), design 1
+        ' with the upper alternative (64 = 1), spending function 1 (85), alpha and beta (70, 71),
+        ' hazards (69, 74), margin (372), N (116, 117), accrual 12 (342) with 50 % at mid-accrual
+        ' (344), study time 24 (349), equal spacing (6 = 0), the brief report (315 = 1).
+        Dim panel As New ZENDEZO.PanelFrm
+        ReDim panel.PanelObjects(380)
+        For slot As Integer = 0 To 380
+            ReDim panel.PanelObjects(slot).V(0)
+            panel.PanelObjects(slot).V(0) = 0
+        Next
+        For Each textSlot As Integer In {5, 7, 8, 20, 21, 58, 59, 60, 61, 316, 317, 318, 319, 327, 328}
+            panel.PanelObjects(textSlot).V(0) = ""
+        Next
+        panel.PanelObjects(121).V(0) = "1"
+        panel.PanelObjects(126).V(0) = "2"
+        panel.PanelObjects(63).V(0) = "3"
+        panel.PanelObjects(334).V(0) = "4"
+        panel.PanelObjects(335).V(0) = "5"
+        panel.PanelObjects(54).V(0) = 2
+        panel.PanelObjects(337).V(0) = 1
+        panel.PanelObjects(64).V(0) = 1
+        panel.PanelObjects(85).V(0) = 1
+        panel.PanelObjects(70).V(0) = "0.025"
+        panel.PanelObjects(71).V(0) = "0.1"
+        panel.PanelObjects(69).V(0) = "0.1"
+        panel.PanelObjects(74).V(0) = "0.1"
+        panel.PanelObjects(372).V(0) = "0.05"
+        panel.PanelObjects(116).V(0) = "100"
+        panel.PanelObjects(117).V(0) = "100"
+        panel.PanelObjects(142).V(0) = "95"
+        panel.PanelObjects(342).V(0) = "12"
+        panel.PanelObjects(344).V(0) = "50"
+        panel.PanelObjects(349).V(0) = "24"
+        panel.PanelObjects(315).V(0) = 1
+
+        Dim procId As Integer = 510
+        Dim newProc As New ZENDEZO.GSTwoSurvNI
+        newProc.LoadGroupSequentialDesign(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        ' Cells stand side by side (blank separators), unrounded. The look row: look, N1, N2,
+        ' events 1 and 2, rates, difference, error. The stage row: look, z, ..., fraction.
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("4123.01558907", report)
+        Assert.Contains("144220.06666666666666670.05882352941176470.007843137254901960.0628675276", report)
+        Assert.Contains("10.124756572310", report)
+        Assert.Contains("0.024254092141", report)
+    End Sub
+
+End Class
