@@ -12,7 +12,8 @@ Public Class SurvivalDesignTests
         ' The plan: hazard 0.1 in both groups, 100 subjects a group entering evenly over 12
         ' months (50 % accrued at mid-accrual), study end 24. A subject's chance of an event by the
         ' end is P = 1 - (e^-1.2 - e^-2.4) / 1.2 = 0.8246031, so the maximum information of the
-        ' hazard difference is 1 / (2 * 0.1^2 / (100 P)) = 4123.015589.
+        ' hazard difference is 1 / (2 * 0.1^2 / (100 P)) = 4123.015589. At the planned look, month
+        ' 12, all have entered and P(12) = 1 - (1 - e^-1.2) / 1.2 = 0.4176618: information 2088.309.
         ' Look 1 at month 12 (the one look with data): group 1 enters at 0, 1, 2, 3 and leaves at
         ' 4 (event), 20 (censored), 8 (event), 20 (censored): exposure to 12 is 4 + 11 + 6 + 9 = 30,
         ' 2 events, rate 0.0666667; group 2 leaves at 6, 20, 10, 20: exposure 6 + 11 + 8 + 9 = 34,
@@ -86,6 +87,7 @@ Public Class SurvivalDesignTests
         ' events 1 and 2, rates, difference, error. The stage row: look, z, ..., fraction.
         Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
         Assert.Contains("4123.01558907", report)
+        Assert.Contains("2088.3092163008", report)
         Assert.Contains("144220.06666666666666670.05882352941176470.007843137254901960.0628675276", report)
         Assert.Contains("10.124756572310", report)
         Assert.Contains("0.024254092141", report)
