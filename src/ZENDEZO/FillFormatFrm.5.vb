@@ -226,17 +226,19 @@ Namespace ZENDEZO
             End If
         End Sub
 
-        Private Sub OnCancelClick(sender As Object, e As EventArgs)
-            IsAccepted = False
-            Close()
-        End Sub
-
-        Private Sub OnOkClick(sender As Object, e As EventArgs)
+        Private Sub OnCancelClick(sender As Object, e As EventArgs) Handles Btn_Cancel.Click
+            ' As FillDefaultFrm's FillEnabled: True (the start value) keeps the caller's fills, and
+            ' only OK's False hands the edited FillGroups back (AxisHelper.ShowFillDialog).
             IsAccepted = True
             Close()
         End Sub
 
-        Private Sub OnFormatLoad(sender As Object, e As EventArgs)
+        Private Sub OnOkClick(sender As Object, e As EventArgs) Handles Btn_OK.Click
+            IsAccepted = False
+            Close()
+        End Sub
+
+        Private Sub OnFormatLoad(sender As Object, e As EventArgs) Handles Btn_ChangeAll.Click
             Dim title As String = StringTable.ReadString(180007)
             _isInitialized = False
             ' _isInitialized stays False while ShowFillDefaultsDialog runs, so any guarded handler
@@ -250,7 +252,7 @@ Namespace ZENDEZO
             ChartHelpers.SetSplitPanelCollapse(_selectedStyleIndex, MainSplitter)
         End Sub
 
-        Private Sub OnSplitterMoved(sender As Object, e As SplitterEventArgs)
+        Private Sub OnSplitterMoved(sender As Object, e As SplitterEventArgs) Handles MainSplitter.SplitterMoved
             If _isInitialized Then
                 ' The splitter may not go past _selectedPageIndex. The clamped distance is kept in
                 ' _selectedStyleIndex so Resize can reapply the same collapse.
@@ -262,7 +264,7 @@ Namespace ZENDEZO
             End If
         End Sub
 
-        Private Sub OnFormShown(sender As Object, e As EventArgs)
+        Private Sub OnFormShown(sender As Object, e As EventArgs) Handles UpdateTimer.Tick
             UpdateTimer.Enabled = False
             ' This is guarded so each handler is attached once; a second AddHandler would make the
             ' event call the handler twice.

@@ -229,7 +229,7 @@ Partial Public NotInheritable Class FillFormatFrm
     ''' This has the standard event-handler signature so it can be wired to a control event. Neither
     ''' argument is read.
     ''' </summary>
-    Private Sub CopyGroupFills(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub CopyGroupFills(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Btn_CopyToDefaults.Click
         Dim GrpNum As Integer
 
         ' The upper bound is inclusive, so groups 0 through LastGrpNum are copied, for example

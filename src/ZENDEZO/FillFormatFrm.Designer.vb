@@ -469,589 +469,592 @@ Partial Class FillFormatFrm
         '
         'SpinBoxSlot01
         '
-        Me.SpinBoxSlot01.Name = "SpinBoxSlot01"
+        ' Each fill button and transparency box is named after its group (Btn_Fill<g>, Spin_Trans<g>,
+        ' g its slot in CreateSplitButtons and InitializeSpinBoxes): the handlers read the group from
+        ' the name's trailing number (SplitTrailingInteger).
+        Me.SpinBoxSlot01.Name = "Spin_Trans16"
         Me.SpinBoxSlot01.Location = New System.Drawing.Point(10, 190)
         Me.Controls.Add(Me.SpinBoxSlot01)
         '
         'SpinBoxSlot02
         '
-        Me.SpinBoxSlot02.Name = "SpinBoxSlot02"
+        Me.SpinBoxSlot02.Name = "Spin_Trans2"
         Me.SpinBoxSlot02.Location = New System.Drawing.Point(10, 220)
         Me.Controls.Add(Me.SpinBoxSlot02)
         '
         'SpinBoxSlot03
         '
-        Me.SpinBoxSlot03.Name = "SpinBoxSlot03"
+        Me.SpinBoxSlot03.Name = "Spin_Trans1"
         Me.SpinBoxSlot03.Location = New System.Drawing.Point(10, 250)
         Me.Controls.Add(Me.SpinBoxSlot03)
         '
         'SpinBoxSlot04
         '
-        Me.SpinBoxSlot04.Name = "SpinBoxSlot04"
+        Me.SpinBoxSlot04.Name = "Spin_Trans11"
         Me.SpinBoxSlot04.Location = New System.Drawing.Point(10, 280)
         Me.Controls.Add(Me.SpinBoxSlot04)
         '
         'SpinBoxSlot05
         '
-        Me.SpinBoxSlot05.Name = "SpinBoxSlot05"
+        Me.SpinBoxSlot05.Name = "Spin_Trans3"
         Me.SpinBoxSlot05.Location = New System.Drawing.Point(10, 310)
         Me.Controls.Add(Me.SpinBoxSlot05)
         '
         'SpinBoxSlot06
         '
-        Me.SpinBoxSlot06.Name = "SpinBoxSlot06"
+        Me.SpinBoxSlot06.Name = "Spin_Trans4"
         Me.SpinBoxSlot06.Location = New System.Drawing.Point(10, 340)
         Me.Controls.Add(Me.SpinBoxSlot06)
         '
         'SpinBoxSlot07
         '
-        Me.SpinBoxSlot07.Name = "SpinBoxSlot07"
+        Me.SpinBoxSlot07.Name = "Spin_Trans20"
         Me.SpinBoxSlot07.Location = New System.Drawing.Point(10, 370)
         Me.Controls.Add(Me.SpinBoxSlot07)
         '
         'SpinBoxSlot08
         '
-        Me.SpinBoxSlot08.Name = "SpinBoxSlot08"
+        Me.SpinBoxSlot08.Name = "Spin_Trans10"
         Me.SpinBoxSlot08.Location = New System.Drawing.Point(10, 400)
         Me.Controls.Add(Me.SpinBoxSlot08)
         '
         'SpinBoxSlot09
         '
-        Me.SpinBoxSlot09.Name = "SpinBoxSlot09"
+        Me.SpinBoxSlot09.Name = "Spin_Trans17"
         Me.SpinBoxSlot09.Location = New System.Drawing.Point(10, 430)
         Me.Controls.Add(Me.SpinBoxSlot09)
         '
         'SpinBoxSlot10
         '
-        Me.SpinBoxSlot10.Name = "SpinBoxSlot10"
+        Me.SpinBoxSlot10.Name = "Spin_Trans9"
         Me.SpinBoxSlot10.Location = New System.Drawing.Point(10, 460)
         Me.Controls.Add(Me.SpinBoxSlot10)
         '
         'SpinBoxSlot11
         '
-        Me.SpinBoxSlot11.Name = "SpinBoxSlot11"
+        Me.SpinBoxSlot11.Name = "Spin_Trans8"
         Me.SpinBoxSlot11.Location = New System.Drawing.Point(10, 490)
         Me.Controls.Add(Me.SpinBoxSlot11)
         '
         'SpinBoxSlot12
         '
-        Me.SpinBoxSlot12.Name = "SpinBoxSlot12"
+        Me.SpinBoxSlot12.Name = "Spin_Trans19"
         Me.SpinBoxSlot12.Location = New System.Drawing.Point(10, 520)
         Me.Controls.Add(Me.SpinBoxSlot12)
         '
         'SpinBoxSlot13
         '
-        Me.SpinBoxSlot13.Name = "SpinBoxSlot13"
+        Me.SpinBoxSlot13.Name = "Spin_Trans7"
         Me.SpinBoxSlot13.Location = New System.Drawing.Point(10, 550)
         Me.Controls.Add(Me.SpinBoxSlot13)
         '
         'SpinBoxSlot14
         '
-        Me.SpinBoxSlot14.Name = "SpinBoxSlot14"
+        Me.SpinBoxSlot14.Name = "Spin_Trans18"
         Me.SpinBoxSlot14.Location = New System.Drawing.Point(10, 580)
         Me.Controls.Add(Me.SpinBoxSlot14)
         '
         'SpinBoxSlot15
         '
-        Me.SpinBoxSlot15.Name = "SpinBoxSlot15"
+        Me.SpinBoxSlot15.Name = "Spin_Trans13"
         Me.SpinBoxSlot15.Location = New System.Drawing.Point(160, 10)
         Me.Controls.Add(Me.SpinBoxSlot15)
         '
         'SpinBoxSlot16
         '
-        Me.SpinBoxSlot16.Name = "SpinBoxSlot16"
+        Me.SpinBoxSlot16.Name = "Spin_Trans6"
         Me.SpinBoxSlot16.Location = New System.Drawing.Point(160, 40)
         Me.Controls.Add(Me.SpinBoxSlot16)
         '
         'SpinBoxSlot17
         '
-        Me.SpinBoxSlot17.Name = "SpinBoxSlot17"
+        Me.SpinBoxSlot17.Name = "Spin_Trans15"
         Me.SpinBoxSlot17.Location = New System.Drawing.Point(160, 70)
         Me.Controls.Add(Me.SpinBoxSlot17)
         '
         'SpinBoxSlot18
         '
-        Me.SpinBoxSlot18.Name = "SpinBoxSlot18"
+        Me.SpinBoxSlot18.Name = "Spin_Trans5"
         Me.SpinBoxSlot18.Location = New System.Drawing.Point(160, 100)
         Me.Controls.Add(Me.SpinBoxSlot18)
         '
         'SpinBoxSlot19
         '
-        Me.SpinBoxSlot19.Name = "SpinBoxSlot19"
+        Me.SpinBoxSlot19.Name = "Spin_Trans12"
         Me.SpinBoxSlot19.Location = New System.Drawing.Point(160, 130)
         Me.Controls.Add(Me.SpinBoxSlot19)
         '
         'SpinBoxSlot20
         '
-        Me.SpinBoxSlot20.Name = "SpinBoxSlot20"
+        Me.SpinBoxSlot20.Name = "Spin_Trans14"
         Me.SpinBoxSlot20.Location = New System.Drawing.Point(160, 160)
         Me.Controls.Add(Me.SpinBoxSlot20)
         '
         'SpinBoxSlot21
         '
-        Me.SpinBoxSlot21.Name = "SpinBoxSlot21"
+        Me.SpinBoxSlot21.Name = "Spin_Trans40"
         Me.SpinBoxSlot21.Location = New System.Drawing.Point(160, 190)
         Me.Controls.Add(Me.SpinBoxSlot21)
         '
         'SpinBoxSlot22
         '
-        Me.SpinBoxSlot22.Name = "SpinBoxSlot22"
+        Me.SpinBoxSlot22.Name = "Spin_Trans30"
         Me.SpinBoxSlot22.Location = New System.Drawing.Point(160, 220)
         Me.Controls.Add(Me.SpinBoxSlot22)
         '
         'SpinBoxSlot23
         '
-        Me.SpinBoxSlot23.Name = "SpinBoxSlot23"
+        Me.SpinBoxSlot23.Name = "Spin_Trans29"
         Me.SpinBoxSlot23.Location = New System.Drawing.Point(160, 250)
         Me.Controls.Add(Me.SpinBoxSlot23)
         '
         'SpinBoxSlot24
         '
-        Me.SpinBoxSlot24.Name = "SpinBoxSlot24"
+        Me.SpinBoxSlot24.Name = "Spin_Trans39"
         Me.SpinBoxSlot24.Location = New System.Drawing.Point(160, 280)
         Me.Controls.Add(Me.SpinBoxSlot24)
         '
         'SpinBoxSlot25
         '
-        Me.SpinBoxSlot25.Name = "SpinBoxSlot25"
+        Me.SpinBoxSlot25.Name = "Spin_Trans31"
         Me.SpinBoxSlot25.Location = New System.Drawing.Point(160, 310)
         Me.Controls.Add(Me.SpinBoxSlot25)
         '
         'SpinBoxSlot26
         '
-        Me.SpinBoxSlot26.Name = "SpinBoxSlot26"
+        Me.SpinBoxSlot26.Name = "Spin_Trans28"
         Me.SpinBoxSlot26.Location = New System.Drawing.Point(160, 340)
         Me.Controls.Add(Me.SpinBoxSlot26)
         '
         'SpinBoxSlot27
         '
-        Me.SpinBoxSlot27.Name = "SpinBoxSlot27"
+        Me.SpinBoxSlot27.Name = "Spin_Trans38"
         Me.SpinBoxSlot27.Location = New System.Drawing.Point(160, 370)
         Me.Controls.Add(Me.SpinBoxSlot27)
         '
         'SpinBoxSlot28
         '
-        Me.SpinBoxSlot28.Name = "SpinBoxSlot28"
+        Me.SpinBoxSlot28.Name = "Spin_Trans27"
         Me.SpinBoxSlot28.Location = New System.Drawing.Point(160, 400)
         Me.Controls.Add(Me.SpinBoxSlot28)
         '
         'SpinBoxSlot29
         '
-        Me.SpinBoxSlot29.Name = "SpinBoxSlot29"
+        Me.SpinBoxSlot29.Name = "Spin_Trans37"
         Me.SpinBoxSlot29.Location = New System.Drawing.Point(160, 430)
         Me.Controls.Add(Me.SpinBoxSlot29)
         '
         'SpinBoxSlot30
         '
-        Me.SpinBoxSlot30.Name = "SpinBoxSlot30"
+        Me.SpinBoxSlot30.Name = "Spin_Trans26"
         Me.SpinBoxSlot30.Location = New System.Drawing.Point(160, 460)
         Me.Controls.Add(Me.SpinBoxSlot30)
         '
         'SpinBoxSlot31
         '
-        Me.SpinBoxSlot31.Name = "SpinBoxSlot31"
+        Me.SpinBoxSlot31.Name = "Spin_Trans36"
         Me.SpinBoxSlot31.Location = New System.Drawing.Point(160, 490)
         Me.Controls.Add(Me.SpinBoxSlot31)
         '
         'SpinBoxSlot32
         '
-        Me.SpinBoxSlot32.Name = "SpinBoxSlot32"
+        Me.SpinBoxSlot32.Name = "Spin_Trans35"
         Me.SpinBoxSlot32.Location = New System.Drawing.Point(160, 520)
         Me.Controls.Add(Me.SpinBoxSlot32)
         '
         'SpinBoxSlot33
         '
-        Me.SpinBoxSlot33.Name = "SpinBoxSlot33"
+        Me.SpinBoxSlot33.Name = "Spin_Trans25"
         Me.SpinBoxSlot33.Location = New System.Drawing.Point(160, 550)
         Me.Controls.Add(Me.SpinBoxSlot33)
         '
         'SpinBoxSlot34
         '
-        Me.SpinBoxSlot34.Name = "SpinBoxSlot34"
+        Me.SpinBoxSlot34.Name = "Spin_Trans24"
         Me.SpinBoxSlot34.Location = New System.Drawing.Point(160, 580)
         Me.Controls.Add(Me.SpinBoxSlot34)
         '
         'SpinBoxSlot35
         '
-        Me.SpinBoxSlot35.Name = "SpinBoxSlot35"
+        Me.SpinBoxSlot35.Name = "Spin_Trans34"
         Me.SpinBoxSlot35.Location = New System.Drawing.Point(310, 10)
         Me.Controls.Add(Me.SpinBoxSlot35)
         '
         'SpinBoxSlot36
         '
-        Me.SpinBoxSlot36.Name = "SpinBoxSlot36"
+        Me.SpinBoxSlot36.Name = "Spin_Trans23"
         Me.SpinBoxSlot36.Location = New System.Drawing.Point(310, 40)
         Me.Controls.Add(Me.SpinBoxSlot36)
         '
         'SpinBoxSlot37
         '
-        Me.SpinBoxSlot37.Name = "SpinBoxSlot37"
+        Me.SpinBoxSlot37.Name = "Spin_Trans32"
         Me.SpinBoxSlot37.Location = New System.Drawing.Point(310, 70)
         Me.Controls.Add(Me.SpinBoxSlot37)
         '
         'SpinBoxSlot38
         '
-        Me.SpinBoxSlot38.Name = "SpinBoxSlot38"
+        Me.SpinBoxSlot38.Name = "Spin_Trans22"
         Me.SpinBoxSlot38.Location = New System.Drawing.Point(310, 100)
         Me.Controls.Add(Me.SpinBoxSlot38)
         '
         'SpinBoxSlot39
         '
-        Me.SpinBoxSlot39.Name = "SpinBoxSlot39"
+        Me.SpinBoxSlot39.Name = "Spin_Trans33"
         Me.SpinBoxSlot39.Location = New System.Drawing.Point(310, 130)
         Me.Controls.Add(Me.SpinBoxSlot39)
         '
         'SpinBoxSlot40
         '
-        Me.SpinBoxSlot40.Name = "SpinBoxSlot40"
+        Me.SpinBoxSlot40.Name = "Spin_Trans21"
         Me.SpinBoxSlot40.Location = New System.Drawing.Point(310, 160)
         Me.Controls.Add(Me.SpinBoxSlot40)
         '
         'SpinBoxSlot41
         '
-        Me.SpinBoxSlot41.Name = "SpinBoxSlot41"
+        Me.SpinBoxSlot41.Name = "Spin_Trans60"
         Me.SpinBoxSlot41.Location = New System.Drawing.Point(310, 190)
         Me.Controls.Add(Me.SpinBoxSlot41)
         '
         'SpinBoxSlot42
         '
-        Me.SpinBoxSlot42.Name = "SpinBoxSlot42"
+        Me.SpinBoxSlot42.Name = "Spin_Trans50"
         Me.SpinBoxSlot42.Location = New System.Drawing.Point(310, 220)
         Me.Controls.Add(Me.SpinBoxSlot42)
         '
         'SpinBoxSlot43
         '
-        Me.SpinBoxSlot43.Name = "SpinBoxSlot43"
+        Me.SpinBoxSlot43.Name = "Spin_Trans49"
         Me.SpinBoxSlot43.Location = New System.Drawing.Point(310, 250)
         Me.Controls.Add(Me.SpinBoxSlot43)
         '
         'SpinBoxSlot44
         '
-        Me.SpinBoxSlot44.Name = "SpinBoxSlot44"
+        Me.SpinBoxSlot44.Name = "Spin_Trans59"
         Me.SpinBoxSlot44.Location = New System.Drawing.Point(310, 280)
         Me.Controls.Add(Me.SpinBoxSlot44)
         '
         'SpinBoxSlot45
         '
-        Me.SpinBoxSlot45.Name = "SpinBoxSlot45"
+        Me.SpinBoxSlot45.Name = "Spin_Trans51"
         Me.SpinBoxSlot45.Location = New System.Drawing.Point(310, 310)
         Me.Controls.Add(Me.SpinBoxSlot45)
         '
         'SpinBoxSlot46
         '
-        Me.SpinBoxSlot46.Name = "SpinBoxSlot46"
+        Me.SpinBoxSlot46.Name = "Spin_Trans48"
         Me.SpinBoxSlot46.Location = New System.Drawing.Point(310, 340)
         Me.Controls.Add(Me.SpinBoxSlot46)
         '
         'SpinBoxSlot47
         '
-        Me.SpinBoxSlot47.Name = "SpinBoxSlot47"
+        Me.SpinBoxSlot47.Name = "Spin_Trans58"
         Me.SpinBoxSlot47.Location = New System.Drawing.Point(310, 370)
         Me.Controls.Add(Me.SpinBoxSlot47)
         '
         'SpinBoxSlot48
         '
-        Me.SpinBoxSlot48.Name = "SpinBoxSlot48"
+        Me.SpinBoxSlot48.Name = "Spin_Trans47"
         Me.SpinBoxSlot48.Location = New System.Drawing.Point(310, 400)
         Me.Controls.Add(Me.SpinBoxSlot48)
         '
         'SpinBoxSlot49
         '
-        Me.SpinBoxSlot49.Name = "SpinBoxSlot49"
+        Me.SpinBoxSlot49.Name = "Spin_Trans57"
         Me.SpinBoxSlot49.Location = New System.Drawing.Point(310, 430)
         Me.Controls.Add(Me.SpinBoxSlot49)
         '
         'SpinBoxSlot50
         '
-        Me.SpinBoxSlot50.Name = "SpinBoxSlot50"
+        Me.SpinBoxSlot50.Name = "Spin_Trans46"
         Me.SpinBoxSlot50.Location = New System.Drawing.Point(310, 460)
         Me.Controls.Add(Me.SpinBoxSlot50)
         '
         'SplitButtonBravo
         '
-        Me.SplitButtonBravo.Name = "SplitButtonBravo"
+        Me.SplitButtonBravo.Name = "Btn_Fill76"
         Me.SplitButtonBravo.Location = New System.Drawing.Point(310, 490)
         Me.Controls.Add(Me.SplitButtonBravo)
         '
         'SplitButtonCharlie
         '
-        Me.SplitButtonCharlie.Name = "SplitButtonCharlie"
+        Me.SplitButtonCharlie.Name = "Btn_Fill75"
         Me.SplitButtonCharlie.Location = New System.Drawing.Point(310, 520)
         Me.Controls.Add(Me.SplitButtonCharlie)
         '
         'SplitButtonDelta
         '
-        Me.SplitButtonDelta.Name = "SplitButtonDelta"
+        Me.SplitButtonDelta.Name = "Btn_Fill74"
         Me.SplitButtonDelta.Location = New System.Drawing.Point(310, 550)
         Me.Controls.Add(Me.SplitButtonDelta)
         '
         'SplitButtonEcho
         '
-        Me.SplitButtonEcho.Name = "SplitButtonEcho"
+        Me.SplitButtonEcho.Name = "Btn_Fill73"
         Me.SplitButtonEcho.Location = New System.Drawing.Point(310, 580)
         Me.Controls.Add(Me.SplitButtonEcho)
         '
         'SplitButtonFoxtrot
         '
-        Me.SplitButtonFoxtrot.Name = "SplitButtonFoxtrot"
+        Me.SplitButtonFoxtrot.Name = "Btn_Fill70"
         Me.SplitButtonFoxtrot.Location = New System.Drawing.Point(460, 10)
         Me.Controls.Add(Me.SplitButtonFoxtrot)
         '
         'SplitButtonGolf
         '
-        Me.SplitButtonGolf.Name = "SplitButtonGolf"
+        Me.SplitButtonGolf.Name = "Btn_Fill33"
         Me.SplitButtonGolf.Location = New System.Drawing.Point(460, 40)
         Me.Controls.Add(Me.SplitButtonGolf)
         '
         'SplitButtonHotel
         '
-        Me.SplitButtonHotel.Name = "SplitButtonHotel"
+        Me.SplitButtonHotel.Name = "Btn_Fill34"
         Me.SplitButtonHotel.Location = New System.Drawing.Point(460, 70)
         Me.Controls.Add(Me.SplitButtonHotel)
         '
         'SplitButtonIndia
         '
-        Me.SplitButtonIndia.Name = "SplitButtonIndia"
+        Me.SplitButtonIndia.Name = "Btn_Fill71"
         Me.SplitButtonIndia.Location = New System.Drawing.Point(460, 100)
         Me.Controls.Add(Me.SplitButtonIndia)
         '
         'SplitButtonJuliet
         '
-        Me.SplitButtonJuliet.Name = "SplitButtonJuliet"
+        Me.SplitButtonJuliet.Name = "Btn_Fill32"
         Me.SplitButtonJuliet.Location = New System.Drawing.Point(460, 130)
         Me.Controls.Add(Me.SplitButtonJuliet)
         '
         'SplitButtonKilo
         '
-        Me.SplitButtonKilo.Name = "SplitButtonKilo"
+        Me.SplitButtonKilo.Name = "Btn_Fill29"
         Me.SplitButtonKilo.Location = New System.Drawing.Point(460, 160)
         Me.Controls.Add(Me.SplitButtonKilo)
         '
         'SplitButtonLima
         '
-        Me.SplitButtonLima.Name = "SplitButtonLima"
+        Me.SplitButtonLima.Name = "Btn_Fill69"
         Me.SplitButtonLima.Location = New System.Drawing.Point(460, 190)
         Me.Controls.Add(Me.SplitButtonLima)
         '
         'SplitButtonMike
         '
-        Me.SplitButtonMike.Name = "SplitButtonMike"
+        Me.SplitButtonMike.Name = "Btn_Fill35"
         Me.SplitButtonMike.Location = New System.Drawing.Point(460, 220)
         Me.Controls.Add(Me.SplitButtonMike)
         '
         'SplitButtonNovember
         '
-        Me.SplitButtonNovember.Name = "SplitButtonNovember"
+        Me.SplitButtonNovember.Name = "Btn_Fill72"
         Me.SplitButtonNovember.Location = New System.Drawing.Point(460, 250)
         Me.Controls.Add(Me.SplitButtonNovember)
         '
         'SplitButtonOscar
         '
-        Me.SplitButtonOscar.Name = "SplitButtonOscar"
+        Me.SplitButtonOscar.Name = "Btn_Fill31"
         Me.SplitButtonOscar.Location = New System.Drawing.Point(460, 280)
         Me.Controls.Add(Me.SplitButtonOscar)
         '
         'SplitButtonPapa
         '
-        Me.SplitButtonPapa.Name = "SplitButtonPapa"
+        Me.SplitButtonPapa.Name = "Btn_Fill36"
         Me.SplitButtonPapa.Location = New System.Drawing.Point(460, 310)
         Me.Controls.Add(Me.SplitButtonPapa)
         '
         'SplitButtonQuebec
         '
-        Me.SplitButtonQuebec.Name = "SplitButtonQuebec"
+        Me.SplitButtonQuebec.Name = "Btn_Fill30"
         Me.SplitButtonQuebec.Location = New System.Drawing.Point(460, 340)
         Me.Controls.Add(Me.SplitButtonQuebec)
         '
         'SplitButtonRomeo
         '
-        Me.SplitButtonRomeo.Name = "SplitButtonRomeo"
+        Me.SplitButtonRomeo.Name = "Btn_Fill62"
         Me.SplitButtonRomeo.Location = New System.Drawing.Point(460, 370)
         Me.Controls.Add(Me.SplitButtonRomeo)
         '
         'SplitButtonSierra
         '
-        Me.SplitButtonSierra.Name = "SplitButtonSierra"
+        Me.SplitButtonSierra.Name = "Btn_Fill37"
         Me.SplitButtonSierra.Location = New System.Drawing.Point(460, 400)
         Me.Controls.Add(Me.SplitButtonSierra)
         '
         'SplitButtonTango
         '
-        Me.SplitButtonTango.Name = "SplitButtonTango"
+        Me.SplitButtonTango.Name = "Btn_Fill68"
         Me.SplitButtonTango.Location = New System.Drawing.Point(460, 430)
         Me.Controls.Add(Me.SplitButtonTango)
         '
         'SplitButtonUniform
         '
-        Me.SplitButtonUniform.Name = "SplitButtonUniform"
+        Me.SplitButtonUniform.Name = "Btn_Fill41"
         Me.SplitButtonUniform.Location = New System.Drawing.Point(460, 460)
         Me.Controls.Add(Me.SplitButtonUniform)
         '
         'SplitButtonVictor
         '
-        Me.SplitButtonVictor.Name = "SplitButtonVictor"
+        Me.SplitButtonVictor.Name = "Btn_Fill63"
         Me.SplitButtonVictor.Location = New System.Drawing.Point(460, 490)
         Me.Controls.Add(Me.SplitButtonVictor)
         '
         'SplitButtonWhiskey
         '
-        Me.SplitButtonWhiskey.Name = "SplitButtonWhiskey"
+        Me.SplitButtonWhiskey.Name = "Btn_Fill42"
         Me.SplitButtonWhiskey.Location = New System.Drawing.Point(460, 520)
         Me.Controls.Add(Me.SplitButtonWhiskey)
         '
         'SplitButtonXray
         '
-        Me.SplitButtonXray.Name = "SplitButtonXray"
+        Me.SplitButtonXray.Name = "Btn_Fill67"
         Me.SplitButtonXray.Location = New System.Drawing.Point(460, 550)
         Me.Controls.Add(Me.SplitButtonXray)
         '
         'SplitButtonYankee
         '
-        Me.SplitButtonYankee.Name = "SplitButtonYankee"
+        Me.SplitButtonYankee.Name = "Btn_Fill40"
         Me.SplitButtonYankee.Location = New System.Drawing.Point(460, 580)
         Me.Controls.Add(Me.SplitButtonYankee)
         '
         'SplitButtonZulu
         '
-        Me.SplitButtonZulu.Name = "SplitButtonZulu"
+        Me.SplitButtonZulu.Name = "Btn_Fill61"
         Me.SplitButtonZulu.Location = New System.Drawing.Point(610, 10)
         Me.Controls.Add(Me.SplitButtonZulu)
         '
         'SplitButtonAmber
         '
-        Me.SplitButtonAmber.Name = "SplitButtonAmber"
+        Me.SplitButtonAmber.Name = "Btn_Fill43"
         Me.SplitButtonAmber.Location = New System.Drawing.Point(610, 40)
         Me.Controls.Add(Me.SplitButtonAmber)
         '
         'SplitButtonBirch
         '
-        Me.SplitButtonBirch.Name = "SplitButtonBirch"
+        Me.SplitButtonBirch.Name = "Btn_Fill64"
         Me.SplitButtonBirch.Location = New System.Drawing.Point(610, 70)
         Me.Controls.Add(Me.SplitButtonBirch)
         '
         'SplitButtonCedar
         '
-        Me.SplitButtonCedar.Name = "SplitButtonCedar"
+        Me.SplitButtonCedar.Name = "Btn_Fill39"
         Me.SplitButtonCedar.Location = New System.Drawing.Point(610, 100)
         Me.Controls.Add(Me.SplitButtonCedar)
         '
         'SplitButtonDune
         '
-        Me.SplitButtonDune.Name = "SplitButtonDune"
+        Me.SplitButtonDune.Name = "Btn_Fill66"
         Me.SplitButtonDune.Location = New System.Drawing.Point(610, 130)
         Me.Controls.Add(Me.SplitButtonDune)
         '
         'SplitButtonEmber
         '
-        Me.SplitButtonEmber.Name = "SplitButtonEmber"
+        Me.SplitButtonEmber.Name = "Btn_Fill44"
         Me.SplitButtonEmber.Location = New System.Drawing.Point(610, 160)
         Me.Controls.Add(Me.SplitButtonEmber)
         '
         'SplitButtonFern
         '
-        Me.SplitButtonFern.Name = "SplitButtonFern"
+        Me.SplitButtonFern.Name = "Btn_Fill65"
         Me.SplitButtonFern.Location = New System.Drawing.Point(610, 190)
         Me.Controls.Add(Me.SplitButtonFern)
         '
         'SplitButtonGale
         '
-        Me.SplitButtonGale.Name = "SplitButtonGale"
+        Me.SplitButtonGale.Name = "Btn_Fill38"
         Me.SplitButtonGale.Location = New System.Drawing.Point(610, 220)
         Me.Controls.Add(Me.SplitButtonGale)
         '
         'SplitButtonHarbor
         '
-        Me.SplitButtonHarbor.Name = "SplitButtonHarbor"
+        Me.SplitButtonHarbor.Name = "Btn_Fill54"
         Me.SplitButtonHarbor.Location = New System.Drawing.Point(610, 250)
         Me.Controls.Add(Me.SplitButtonHarbor)
         '
         'SplitButtonIris
         '
-        Me.SplitButtonIris.Name = "SplitButtonIris"
+        Me.SplitButtonIris.Name = "Btn_Fill49"
         Me.SplitButtonIris.Location = New System.Drawing.Point(610, 280)
         Me.Controls.Add(Me.SplitButtonIris)
         '
         'SplitButtonJuniper
         '
-        Me.SplitButtonJuniper.Name = "SplitButtonJuniper"
+        Me.SplitButtonJuniper.Name = "Btn_Fill60"
         Me.SplitButtonJuniper.Location = New System.Drawing.Point(610, 310)
         Me.Controls.Add(Me.SplitButtonJuniper)
         '
         'SplitButtonKestrel
         '
-        Me.SplitButtonKestrel.Name = "SplitButtonKestrel"
+        Me.SplitButtonKestrel.Name = "Btn_Fill50"
         Me.SplitButtonKestrel.Location = New System.Drawing.Point(610, 340)
         Me.Controls.Add(Me.SplitButtonKestrel)
         '
         'SplitButtonLark
         '
-        Me.SplitButtonLark.Name = "SplitButtonLark"
+        Me.SplitButtonLark.Name = "Btn_Fill55"
         Me.SplitButtonLark.Location = New System.Drawing.Point(610, 370)
         Me.Controls.Add(Me.SplitButtonLark)
         '
         'SplitButtonMaple
         '
-        Me.SplitButtonMaple.Name = "SplitButtonMaple"
+        Me.SplitButtonMaple.Name = "Btn_Fill48"
         Me.SplitButtonMaple.Location = New System.Drawing.Point(610, 400)
         Me.Controls.Add(Me.SplitButtonMaple)
         '
         'SplitButtonNectar
         '
-        Me.SplitButtonNectar.Name = "SplitButtonNectar"
+        Me.SplitButtonNectar.Name = "Btn_Fill59"
         Me.SplitButtonNectar.Location = New System.Drawing.Point(610, 430)
         Me.Controls.Add(Me.SplitButtonNectar)
         '
         'SplitButtonOak
         '
-        Me.SplitButtonOak.Name = "SplitButtonOak"
+        Me.SplitButtonOak.Name = "Btn_Fill45"
         Me.SplitButtonOak.Location = New System.Drawing.Point(610, 460)
         Me.Controls.Add(Me.SplitButtonOak)
         '
         'SplitButtonPine
         '
-        Me.SplitButtonPine.Name = "SplitButtonPine"
+        Me.SplitButtonPine.Name = "Btn_Fill53"
         Me.SplitButtonPine.Location = New System.Drawing.Point(610, 490)
         Me.Controls.Add(Me.SplitButtonPine)
         '
         'SplitButtonQuill
         '
-        Me.SplitButtonQuill.Name = "SplitButtonQuill"
+        Me.SplitButtonQuill.Name = "Btn_Fill51"
         Me.SplitButtonQuill.Location = New System.Drawing.Point(610, 520)
         Me.Controls.Add(Me.SplitButtonQuill)
         '
         'SplitButtonReed
         '
-        Me.SplitButtonReed.Name = "SplitButtonReed"
+        Me.SplitButtonReed.Name = "Btn_Fill56"
         Me.SplitButtonReed.Location = New System.Drawing.Point(610, 550)
         Me.Controls.Add(Me.SplitButtonReed)
         '
         'SplitButtonSage
         '
-        Me.SplitButtonSage.Name = "SplitButtonSage"
+        Me.SplitButtonSage.Name = "Btn_Fill47"
         Me.SplitButtonSage.Location = New System.Drawing.Point(610, 580)
         Me.Controls.Add(Me.SplitButtonSage)
         '
         'SplitButtonThorn
         '
-        Me.SplitButtonThorn.Name = "SplitButtonThorn"
+        Me.SplitButtonThorn.Name = "Btn_Fill58"
         Me.SplitButtonThorn.Location = New System.Drawing.Point(760, 10)
         Me.Controls.Add(Me.SplitButtonThorn)
         '
         'SplitButtonWillow
         '
-        Me.SplitButtonWillow.Name = "SplitButtonWillow"
+        Me.SplitButtonWillow.Name = "Btn_Fill52"
         Me.SplitButtonWillow.Location = New System.Drawing.Point(760, 40)
         Me.Controls.Add(Me.SplitButtonWillow)
         '
         'SplitButtonYarrow
         '
-        Me.SplitButtonYarrow.Name = "SplitButtonYarrow"
+        Me.SplitButtonYarrow.Name = "Btn_Fill57"
         Me.SplitButtonYarrow.Location = New System.Drawing.Point(760, 70)
         Me.Controls.Add(Me.SplitButtonYarrow)
         '
         'SplitButtonAspen
         '
-        Me.SplitButtonAspen.Name = "SplitButtonAspen"
+        Me.SplitButtonAspen.Name = "Btn_Fill46"
         Me.SplitButtonAspen.Location = New System.Drawing.Point(760, 100)
         Me.Controls.Add(Me.SplitButtonAspen)
         '
@@ -1133,633 +1136,654 @@ Partial Class FillFormatFrm
         '
         'FormatSplitButton01
         '
-        Me.FormatSplitButton01.Name = "FormatSplitButton01"
+        Me.FormatSplitButton01.Name = "Btn_Fill0"
         Me.FormatSplitButton01.Location = New System.Drawing.Point(760, 400)
         Me.Controls.Add(Me.FormatSplitButton01)
         '
         'FormatSplitButton02
         '
-        Me.FormatSplitButton02.Name = "FormatSplitButton02"
+        Me.FormatSplitButton02.Name = "Btn_Fill1"
         Me.FormatSplitButton02.Location = New System.Drawing.Point(760, 430)
         Me.Controls.Add(Me.FormatSplitButton02)
         '
         'FormatSplitButton15
         '
-        Me.FormatSplitButton15.Name = "FormatSplitButton15"
+        Me.FormatSplitButton15.Name = "Btn_Fill2"
         Me.FormatSplitButton15.Location = New System.Drawing.Point(760, 460)
         Me.Controls.Add(Me.FormatSplitButton15)
         '
         'FormatSplitButton28
         '
-        Me.FormatSplitButton28.Name = "FormatSplitButton28"
+        Me.FormatSplitButton28.Name = "Btn_Fill3"
         Me.FormatSplitButton28.Location = New System.Drawing.Point(760, 490)
         Me.Controls.Add(Me.FormatSplitButton28)
         '
         'FormatSplitButton26
         '
-        Me.FormatSplitButton26.Name = "FormatSplitButton26"
+        Me.FormatSplitButton26.Name = "Btn_Fill4"
         Me.FormatSplitButton26.Location = New System.Drawing.Point(760, 520)
         Me.Controls.Add(Me.FormatSplitButton26)
         '
         'FormatSplitButton14
         '
-        Me.FormatSplitButton14.Name = "FormatSplitButton14"
+        Me.FormatSplitButton14.Name = "Btn_Fill5"
         Me.FormatSplitButton14.Location = New System.Drawing.Point(760, 550)
         Me.Controls.Add(Me.FormatSplitButton14)
         '
         'FormatSplitButton04
         '
-        Me.FormatSplitButton04.Name = "FormatSplitButton04"
+        Me.FormatSplitButton04.Name = "Btn_Fill6"
         Me.FormatSplitButton04.Location = New System.Drawing.Point(760, 580)
         Me.Controls.Add(Me.FormatSplitButton04)
         '
         'FormatSplitButton09
         '
-        Me.FormatSplitButton09.Name = "FormatSplitButton09"
+        Me.FormatSplitButton09.Name = "Btn_Fill7"
         Me.FormatSplitButton09.Location = New System.Drawing.Point(910, 10)
         Me.Controls.Add(Me.FormatSplitButton09)
         '
         'FormatSplitButton18
         '
-        Me.FormatSplitButton18.Name = "FormatSplitButton18"
+        Me.FormatSplitButton18.Name = "Btn_Fill8"
         Me.FormatSplitButton18.Location = New System.Drawing.Point(910, 40)
         Me.Controls.Add(Me.FormatSplitButton18)
         '
         'FormatSplitButton33
         '
-        Me.FormatSplitButton33.Name = "FormatSplitButton33"
+        Me.FormatSplitButton33.Name = "Btn_Fill9"
         Me.FormatSplitButton33.Location = New System.Drawing.Point(910, 70)
         Me.Controls.Add(Me.FormatSplitButton33)
         '
         'FormatSplitButton17
         '
-        Me.FormatSplitButton17.Name = "FormatSplitButton17"
+        Me.FormatSplitButton17.Name = "Btn_Fill10"
         Me.FormatSplitButton17.Location = New System.Drawing.Point(910, 100)
         Me.Controls.Add(Me.FormatSplitButton17)
         '
         'FormatSplitButton07
         '
-        Me.FormatSplitButton07.Name = "FormatSplitButton07"
+        Me.FormatSplitButton07.Name = "Btn_Fill11"
         Me.FormatSplitButton07.Location = New System.Drawing.Point(910, 130)
         Me.Controls.Add(Me.FormatSplitButton07)
         '
         'FormatSplitButton05
         '
-        Me.FormatSplitButton05.Name = "FormatSplitButton05"
+        Me.FormatSplitButton05.Name = "Btn_Fill12"
         Me.FormatSplitButton05.Location = New System.Drawing.Point(910, 160)
         Me.Controls.Add(Me.FormatSplitButton05)
         '
         'FormatSplitButton16
         '
-        Me.FormatSplitButton16.Name = "FormatSplitButton16"
+        Me.FormatSplitButton16.Name = "Btn_Fill13"
         Me.FormatSplitButton16.Location = New System.Drawing.Point(910, 190)
         Me.Controls.Add(Me.FormatSplitButton16)
         '
         'FormatSplitButton30
         '
-        Me.FormatSplitButton30.Name = "FormatSplitButton30"
+        Me.FormatSplitButton30.Name = "Btn_Fill14"
         Me.FormatSplitButton30.Location = New System.Drawing.Point(910, 220)
         Me.Controls.Add(Me.FormatSplitButton30)
         '
         'FormatSplitButton22
         '
-        Me.FormatSplitButton22.Name = "FormatSplitButton22"
+        Me.FormatSplitButton22.Name = "Btn_Fill15"
         Me.FormatSplitButton22.Location = New System.Drawing.Point(910, 250)
         Me.Controls.Add(Me.FormatSplitButton22)
         '
         'FormatSplitButton13
         '
-        Me.FormatSplitButton13.Name = "FormatSplitButton13"
+        Me.FormatSplitButton13.Name = "Btn_Fill16"
         Me.FormatSplitButton13.Location = New System.Drawing.Point(910, 280)
         Me.Controls.Add(Me.FormatSplitButton13)
         '
         'FormatSplitButton03
         '
-        Me.FormatSplitButton03.Name = "FormatSplitButton03"
+        Me.FormatSplitButton03.Name = "Btn_Fill17"
         Me.FormatSplitButton03.Location = New System.Drawing.Point(910, 310)
         Me.Controls.Add(Me.FormatSplitButton03)
         '
         'FormatSplitButton11
         '
-        Me.FormatSplitButton11.Name = "FormatSplitButton11"
+        Me.FormatSplitButton11.Name = "Btn_Fill18"
         Me.FormatSplitButton11.Location = New System.Drawing.Point(910, 340)
         Me.Controls.Add(Me.FormatSplitButton11)
         '
         'FormatSplitButton19
         '
-        Me.FormatSplitButton19.Name = "FormatSplitButton19"
+        Me.FormatSplitButton19.Name = "Btn_Fill19"
         Me.FormatSplitButton19.Location = New System.Drawing.Point(910, 370)
         Me.Controls.Add(Me.FormatSplitButton19)
         '
         'FormatSplitButton24
         '
-        Me.FormatSplitButton24.Name = "FormatSplitButton24"
+        Me.FormatSplitButton24.Name = "Btn_Fill20"
         Me.FormatSplitButton24.Location = New System.Drawing.Point(910, 400)
         Me.Controls.Add(Me.FormatSplitButton24)
         '
         'FormatSplitButton45
         '
-        Me.FormatSplitButton45.Name = "FormatSplitButton45"
+        Me.FormatSplitButton45.Name = "Btn_Fill21"
         Me.FormatSplitButton45.Location = New System.Drawing.Point(910, 430)
         Me.Controls.Add(Me.FormatSplitButton45)
         '
         'FormatSplitButton53
         '
-        Me.FormatSplitButton53.Name = "FormatSplitButton53"
+        Me.FormatSplitButton53.Name = "Btn_Fill22"
         Me.FormatSplitButton53.Location = New System.Drawing.Point(910, 460)
         Me.Controls.Add(Me.FormatSplitButton53)
         '
         'FormatSplitButton49
         '
-        Me.FormatSplitButton49.Name = "FormatSplitButton49"
+        Me.FormatSplitButton49.Name = "Btn_Fill23"
         Me.FormatSplitButton49.Location = New System.Drawing.Point(910, 490)
         Me.Controls.Add(Me.FormatSplitButton49)
         '
         'FormatSplitButton43
         '
-        Me.FormatSplitButton43.Name = "FormatSplitButton43"
+        Me.FormatSplitButton43.Name = "Btn_Fill24"
         Me.FormatSplitButton43.Location = New System.Drawing.Point(910, 520)
         Me.Controls.Add(Me.FormatSplitButton43)
         '
         'FormatSplitButton39
         '
-        Me.FormatSplitButton39.Name = "FormatSplitButton39"
+        Me.FormatSplitButton39.Name = "Btn_Fill25"
         Me.FormatSplitButton39.Location = New System.Drawing.Point(910, 550)
         Me.Controls.Add(Me.FormatSplitButton39)
         '
         'FormatSplitButton41
         '
-        Me.FormatSplitButton41.Name = "FormatSplitButton41"
+        Me.FormatSplitButton41.Name = "Btn_Fill26"
         Me.FormatSplitButton41.Location = New System.Drawing.Point(910, 580)
         Me.Controls.Add(Me.FormatSplitButton41)
         '
         'FormatSplitButton47
         '
-        Me.FormatSplitButton47.Name = "FormatSplitButton47"
+        Me.FormatSplitButton47.Name = "Btn_Fill27"
         Me.FormatSplitButton47.Location = New System.Drawing.Point(1060, 10)
         Me.Controls.Add(Me.FormatSplitButton47)
         '
         'FormatSplitButton51
         '
-        Me.FormatSplitButton51.Name = "FormatSplitButton51"
+        Me.FormatSplitButton51.Name = "Btn_Fill28"
         Me.FormatSplitButton51.Location = New System.Drawing.Point(1060, 40)
         Me.Controls.Add(Me.FormatSplitButton51)
         '
         'FormatSplitButton46
         '
-        Me.FormatSplitButton46.Name = "FormatSplitButton46"
+        Me.FormatSplitButton46.Name = "Btn_Fill77"
         Me.FormatSplitButton46.Location = New System.Drawing.Point(1060, 70)
         Me.Controls.Add(Me.FormatSplitButton46)
         '
         'FormatSplitButton38
         '
-        Me.FormatSplitButton38.Name = "FormatSplitButton38"
+        Me.FormatSplitButton38.Name = "Btn_Fill78"
         Me.FormatSplitButton38.Location = New System.Drawing.Point(1060, 100)
         Me.Controls.Add(Me.FormatSplitButton38)
         '
         'FormatSplitButton42
         '
-        Me.FormatSplitButton42.Name = "FormatSplitButton42"
+        Me.FormatSplitButton42.Name = "Btn_Fill79"
         Me.FormatSplitButton42.Location = New System.Drawing.Point(1060, 130)
         Me.Controls.Add(Me.FormatSplitButton42)
         '
         'FormatSplitButton48
         '
-        Me.FormatSplitButton48.Name = "FormatSplitButton48"
+        Me.FormatSplitButton48.Name = "Btn_Fill80"
         Me.FormatSplitButton48.Location = New System.Drawing.Point(1060, 160)
         Me.Controls.Add(Me.FormatSplitButton48)
         '
         'FormatSplitButton52
         '
-        Me.FormatSplitButton52.Name = "FormatSplitButton52"
+        Me.FormatSplitButton52.Name = "Btn_Fill81"
         Me.FormatSplitButton52.Location = New System.Drawing.Point(1060, 190)
         Me.Controls.Add(Me.FormatSplitButton52)
         '
         'FormatSplitButton50
         '
-        Me.FormatSplitButton50.Name = "FormatSplitButton50"
+        Me.FormatSplitButton50.Name = "Btn_Fill82"
         Me.FormatSplitButton50.Location = New System.Drawing.Point(1060, 220)
         Me.Controls.Add(Me.FormatSplitButton50)
         '
         'FormatSplitButton44
         '
-        Me.FormatSplitButton44.Name = "FormatSplitButton44"
+        Me.FormatSplitButton44.Name = "Btn_Fill83"
         Me.FormatSplitButton44.Location = New System.Drawing.Point(1060, 250)
         Me.Controls.Add(Me.FormatSplitButton44)
         '
         'FormatSplitButton40
         '
-        Me.FormatSplitButton40.Name = "FormatSplitButton40"
+        Me.FormatSplitButton40.Name = "Btn_Fill84"
         Me.FormatSplitButton40.Location = New System.Drawing.Point(1060, 280)
         Me.Controls.Add(Me.FormatSplitButton40)
         '
         'FormatSplitButton37
         '
-        Me.FormatSplitButton37.Name = "FormatSplitButton37"
+        Me.FormatSplitButton37.Name = "Btn_Fill85"
         Me.FormatSplitButton37.Location = New System.Drawing.Point(1060, 310)
         Me.Controls.Add(Me.FormatSplitButton37)
         '
         'FormatSplitButton36
         '
-        Me.FormatSplitButton36.Name = "FormatSplitButton36"
+        Me.FormatSplitButton36.Name = "Btn_Fill86"
         Me.FormatSplitButton36.Location = New System.Drawing.Point(1060, 340)
         Me.Controls.Add(Me.FormatSplitButton36)
         '
         'FormatSplitButton35
         '
-        Me.FormatSplitButton35.Name = "FormatSplitButton35"
+        Me.FormatSplitButton35.Name = "Btn_Fill87"
         Me.FormatSplitButton35.Location = New System.Drawing.Point(1060, 370)
         Me.Controls.Add(Me.FormatSplitButton35)
         '
         'FormatSplitButton34
         '
-        Me.FormatSplitButton34.Name = "FormatSplitButton34"
+        Me.FormatSplitButton34.Name = "Btn_Fill88"
         Me.FormatSplitButton34.Location = New System.Drawing.Point(1060, 400)
         Me.Controls.Add(Me.FormatSplitButton34)
         '
         'FormatSplitButton27
         '
-        Me.FormatSplitButton27.Name = "FormatSplitButton27"
+        Me.FormatSplitButton27.Name = "Btn_Fill89"
         Me.FormatSplitButton27.Location = New System.Drawing.Point(1060, 430)
         Me.Controls.Add(Me.FormatSplitButton27)
         '
         'FormatSplitButton20
         '
-        Me.FormatSplitButton20.Name = "FormatSplitButton20"
+        Me.FormatSplitButton20.Name = "Btn_Fill90"
         Me.FormatSplitButton20.Location = New System.Drawing.Point(1060, 460)
         Me.Controls.Add(Me.FormatSplitButton20)
         '
         'FormatSplitButton23
         '
-        Me.FormatSplitButton23.Name = "FormatSplitButton23"
+        Me.FormatSplitButton23.Name = "Btn_Fill91"
         Me.FormatSplitButton23.Location = New System.Drawing.Point(1060, 490)
         Me.Controls.Add(Me.FormatSplitButton23)
         '
         'FormatSplitButton29
         '
-        Me.FormatSplitButton29.Name = "FormatSplitButton29"
+        Me.FormatSplitButton29.Name = "Btn_Fill92"
         Me.FormatSplitButton29.Location = New System.Drawing.Point(1060, 520)
         Me.Controls.Add(Me.FormatSplitButton29)
         '
         'FormatSplitButton32
         '
-        Me.FormatSplitButton32.Name = "FormatSplitButton32"
+        Me.FormatSplitButton32.Name = "Btn_Fill93"
         Me.FormatSplitButton32.Location = New System.Drawing.Point(1060, 550)
         Me.Controls.Add(Me.FormatSplitButton32)
         '
         'FormatSplitButton31
         '
-        Me.FormatSplitButton31.Name = "FormatSplitButton31"
+        Me.FormatSplitButton31.Name = "Btn_Fill94"
         Me.FormatSplitButton31.Location = New System.Drawing.Point(1060, 580)
         Me.Controls.Add(Me.FormatSplitButton31)
         '
         'FormatSplitButton25
         '
-        Me.FormatSplitButton25.Name = "FormatSplitButton25"
+        Me.FormatSplitButton25.Name = "Btn_Fill95"
         Me.FormatSplitButton25.Location = New System.Drawing.Point(1210, 10)
         Me.Controls.Add(Me.FormatSplitButton25)
         '
         'FormatSplitButton21
         '
-        Me.FormatSplitButton21.Name = "FormatSplitButton21"
+        Me.FormatSplitButton21.Name = "Btn_Fill96"
         Me.FormatSplitButton21.Location = New System.Drawing.Point(1210, 40)
         Me.Controls.Add(Me.FormatSplitButton21)
         '
         'FormatSplitButton12
         '
-        Me.FormatSplitButton12.Name = "FormatSplitButton12"
+        Me.FormatSplitButton12.Name = "Btn_Fill97"
         Me.FormatSplitButton12.Location = New System.Drawing.Point(1210, 70)
         Me.Controls.Add(Me.FormatSplitButton12)
         '
         'FormatSplitButton10
         '
-        Me.FormatSplitButton10.Name = "FormatSplitButton10"
+        Me.FormatSplitButton10.Name = "Btn_Fill98"
         Me.FormatSplitButton10.Location = New System.Drawing.Point(1210, 100)
         Me.Controls.Add(Me.FormatSplitButton10)
         '
         'FormatSplitButton08
         '
-        Me.FormatSplitButton08.Name = "FormatSplitButton08"
+        Me.FormatSplitButton08.Name = "Btn_Fill99"
         Me.FormatSplitButton08.Location = New System.Drawing.Point(1210, 130)
         Me.Controls.Add(Me.FormatSplitButton08)
         '
         'FormatSplitButton06
         '
-        Me.FormatSplitButton06.Name = "FormatSplitButton06"
+        Me.FormatSplitButton06.Name = "Btn_Fill100"
         Me.FormatSplitButton06.Location = New System.Drawing.Point(1210, 160)
         Me.Controls.Add(Me.FormatSplitButton06)
         '
         'SpinBox51
         '
-        Me.SpinBox51.Name = "SpinBox51"
+        Me.SpinBox51.Name = "Spin_Trans0"
         Me.SpinBox51.Location = New System.Drawing.Point(1210, 190)
         Me.Controls.Add(Me.SpinBox51)
         '
         'SpinBox9
         '
-        Me.SpinBox9.Name = "SpinBox9"
+        Me.SpinBox9.Name = "Spin_Trans41"
         Me.SpinBox9.Location = New System.Drawing.Point(1210, 220)
         Me.Controls.Add(Me.SpinBox9)
         '
         'SpinBox8
         '
-        Me.SpinBox8.Name = "SpinBox8"
+        Me.SpinBox8.Name = "Spin_Trans42"
         Me.SpinBox8.Location = New System.Drawing.Point(1210, 250)
         Me.Controls.Add(Me.SpinBox8)
         '
         'SpinBox7
         '
-        Me.SpinBox7.Name = "SpinBox7"
+        Me.SpinBox7.Name = "Spin_Trans43"
         Me.SpinBox7.Location = New System.Drawing.Point(1210, 280)
         Me.Controls.Add(Me.SpinBox7)
         '
         'SpinBox5
         '
-        Me.SpinBox5.Name = "SpinBox5"
+        Me.SpinBox5.Name = "Spin_Trans44"
         Me.SpinBox5.Location = New System.Drawing.Point(1210, 310)
         Me.Controls.Add(Me.SpinBox5)
         '
         'SpinBox3
         '
-        Me.SpinBox3.Name = "SpinBox3"
+        Me.SpinBox3.Name = "Spin_Trans45"
         Me.SpinBox3.Location = New System.Drawing.Point(1210, 340)
         Me.Controls.Add(Me.SpinBox3)
         '
         'SpinBox4
         '
-        Me.SpinBox4.Name = "SpinBox4"
+        Me.SpinBox4.Name = "Spin_Trans52"
         Me.SpinBox4.Location = New System.Drawing.Point(1210, 370)
         Me.Controls.Add(Me.SpinBox4)
         '
         'SpinBox10
         '
-        Me.SpinBox10.Name = "SpinBox10"
+        Me.SpinBox10.Name = "Spin_Trans53"
         Me.SpinBox10.Location = New System.Drawing.Point(1210, 400)
         Me.Controls.Add(Me.SpinBox10)
         '
         'SpinBox6
         '
-        Me.SpinBox6.Name = "SpinBox6"
+        Me.SpinBox6.Name = "Spin_Trans54"
         Me.SpinBox6.Location = New System.Drawing.Point(1210, 430)
         Me.Controls.Add(Me.SpinBox6)
         '
         'SpinBox2
         '
-        Me.SpinBox2.Name = "SpinBox2"
+        Me.SpinBox2.Name = "Spin_Trans55"
         Me.SpinBox2.Location = New System.Drawing.Point(1210, 460)
         Me.Controls.Add(Me.SpinBox2)
         '
         'SpinBox1
         '
-        Me.SpinBox1.Name = "SpinBox1"
+        Me.SpinBox1.Name = "Spin_Trans56"
         Me.SpinBox1.Location = New System.Drawing.Point(1210, 490)
         Me.Controls.Add(Me.SpinBox1)
         '
         'SpinBox29
         '
-        Me.SpinBox29.Name = "SpinBox29"
+        Me.SpinBox29.Name = "Spin_Trans61"
         Me.SpinBox29.Location = New System.Drawing.Point(1210, 520)
         Me.Controls.Add(Me.SpinBox29)
         '
         'SpinBox27
         '
-        Me.SpinBox27.Name = "SpinBox27"
+        Me.SpinBox27.Name = "Spin_Trans62"
         Me.SpinBox27.Location = New System.Drawing.Point(1210, 550)
         Me.Controls.Add(Me.SpinBox27)
         '
         'SpinBox25
         '
-        Me.SpinBox25.Name = "SpinBox25"
+        Me.SpinBox25.Name = "Spin_Trans63"
         Me.SpinBox25.Location = New System.Drawing.Point(1210, 580)
         Me.Controls.Add(Me.SpinBox25)
         '
         'SpinBox23
         '
-        Me.SpinBox23.Name = "SpinBox23"
+        Me.SpinBox23.Name = "Spin_Trans64"
         Me.SpinBox23.Location = New System.Drawing.Point(1360, 10)
         Me.Controls.Add(Me.SpinBox23)
         '
         'SpinBox21
         '
-        Me.SpinBox21.Name = "SpinBox21"
+        Me.SpinBox21.Name = "Spin_Trans65"
         Me.SpinBox21.Location = New System.Drawing.Point(1360, 40)
         Me.Controls.Add(Me.SpinBox21)
         '
         'SpinBox19
         '
-        Me.SpinBox19.Name = "SpinBox19"
+        Me.SpinBox19.Name = "Spin_Trans66"
         Me.SpinBox19.Location = New System.Drawing.Point(1360, 70)
         Me.Controls.Add(Me.SpinBox19)
         '
         'SpinBox17
         '
-        Me.SpinBox17.Name = "SpinBox17"
+        Me.SpinBox17.Name = "Spin_Trans67"
         Me.SpinBox17.Location = New System.Drawing.Point(1360, 100)
         Me.Controls.Add(Me.SpinBox17)
         '
         'SpinBox16
         '
-        Me.SpinBox16.Name = "SpinBox16"
+        Me.SpinBox16.Name = "Spin_Trans68"
         Me.SpinBox16.Location = New System.Drawing.Point(1360, 130)
         Me.Controls.Add(Me.SpinBox16)
         '
         'SpinBox13
         '
-        Me.SpinBox13.Name = "SpinBox13"
+        Me.SpinBox13.Name = "Spin_Trans69"
         Me.SpinBox13.Location = New System.Drawing.Point(1360, 160)
         Me.Controls.Add(Me.SpinBox13)
         '
         'SpinBox12
         '
-        Me.SpinBox12.Name = "SpinBox12"
+        Me.SpinBox12.Name = "Spin_Trans70"
         Me.SpinBox12.Location = New System.Drawing.Point(1360, 190)
         Me.Controls.Add(Me.SpinBox12)
         '
         'SpinBox14
         '
-        Me.SpinBox14.Name = "SpinBox14"
+        Me.SpinBox14.Name = "Spin_Trans71"
         Me.SpinBox14.Location = New System.Drawing.Point(1360, 220)
         Me.Controls.Add(Me.SpinBox14)
         '
         'SpinBox26
         '
-        Me.SpinBox26.Name = "SpinBox26"
+        Me.SpinBox26.Name = "Spin_Trans72"
         Me.SpinBox26.Location = New System.Drawing.Point(1360, 250)
         Me.Controls.Add(Me.SpinBox26)
         '
         'SpinBox28
         '
-        Me.SpinBox28.Name = "SpinBox28"
+        Me.SpinBox28.Name = "Spin_Trans73"
         Me.SpinBox28.Location = New System.Drawing.Point(1360, 280)
         Me.Controls.Add(Me.SpinBox28)
         '
         'SpinBox24
         '
-        Me.SpinBox24.Name = "SpinBox24"
+        Me.SpinBox24.Name = "Spin_Trans74"
         Me.SpinBox24.Location = New System.Drawing.Point(1360, 310)
         Me.Controls.Add(Me.SpinBox24)
         '
         'SpinBox20
         '
-        Me.SpinBox20.Name = "SpinBox20"
+        Me.SpinBox20.Name = "Spin_Trans75"
         Me.SpinBox20.Location = New System.Drawing.Point(1360, 340)
         Me.Controls.Add(Me.SpinBox20)
         '
         'SpinBox30
         '
-        Me.SpinBox30.Name = "SpinBox30"
+        Me.SpinBox30.Name = "Spin_Trans76"
         Me.SpinBox30.Location = New System.Drawing.Point(1360, 370)
         Me.Controls.Add(Me.SpinBox30)
         '
         'SpinBox22
         '
-        Me.SpinBox22.Name = "SpinBox22"
+        Me.SpinBox22.Name = "Spin_Trans77"
         Me.SpinBox22.Location = New System.Drawing.Point(1360, 400)
         Me.Controls.Add(Me.SpinBox22)
         '
         'SpinBox18
         '
-        Me.SpinBox18.Name = "SpinBox18"
+        Me.SpinBox18.Name = "Spin_Trans78"
         Me.SpinBox18.Location = New System.Drawing.Point(1360, 430)
         Me.Controls.Add(Me.SpinBox18)
         '
         'SpinBox15
         '
-        Me.SpinBox15.Name = "SpinBox15"
+        Me.SpinBox15.Name = "Spin_Trans79"
         Me.SpinBox15.Location = New System.Drawing.Point(1360, 460)
         Me.Controls.Add(Me.SpinBox15)
         '
         'SpinBox11
         '
-        Me.SpinBox11.Name = "SpinBox11"
+        Me.SpinBox11.Name = "Spin_Trans80"
         Me.SpinBox11.Location = New System.Drawing.Point(1360, 490)
         Me.Controls.Add(Me.SpinBox11)
         '
         'SpinBox41
         '
-        Me.SpinBox41.Name = "SpinBox41"
+        Me.SpinBox41.Name = "Spin_Trans81"
         Me.SpinBox41.Location = New System.Drawing.Point(1360, 520)
         Me.Controls.Add(Me.SpinBox41)
         '
         'SpinBox40
         '
-        Me.SpinBox40.Name = "SpinBox40"
+        Me.SpinBox40.Name = "Spin_Trans82"
         Me.SpinBox40.Location = New System.Drawing.Point(1360, 550)
         Me.Controls.Add(Me.SpinBox40)
         '
         'SpinBox39
         '
-        Me.SpinBox39.Name = "SpinBox39"
+        Me.SpinBox39.Name = "Spin_Trans83"
         Me.SpinBox39.Location = New System.Drawing.Point(1360, 580)
         Me.Controls.Add(Me.SpinBox39)
         '
         'SpinBox38
         '
-        Me.SpinBox38.Name = "SpinBox38"
+        Me.SpinBox38.Name = "Spin_Trans84"
         Me.SpinBox38.Location = New System.Drawing.Point(1510, 10)
         Me.Controls.Add(Me.SpinBox38)
         '
         'SpinBox37
         '
-        Me.SpinBox37.Name = "SpinBox37"
+        Me.SpinBox37.Name = "Spin_Trans85"
         Me.SpinBox37.Location = New System.Drawing.Point(1510, 40)
         Me.Controls.Add(Me.SpinBox37)
         '
         'SpinBox36
         '
-        Me.SpinBox36.Name = "SpinBox36"
+        Me.SpinBox36.Name = "Spin_Trans86"
         Me.SpinBox36.Location = New System.Drawing.Point(1510, 70)
         Me.Controls.Add(Me.SpinBox36)
         '
         'SpinBox35
         '
-        Me.SpinBox35.Name = "SpinBox35"
+        Me.SpinBox35.Name = "Spin_Trans87"
         Me.SpinBox35.Location = New System.Drawing.Point(1510, 100)
         Me.Controls.Add(Me.SpinBox35)
         '
         'SpinBox34
         '
-        Me.SpinBox34.Name = "SpinBox34"
+        Me.SpinBox34.Name = "Spin_Trans88"
         Me.SpinBox34.Location = New System.Drawing.Point(1510, 130)
         Me.Controls.Add(Me.SpinBox34)
         '
         'SpinBox32
         '
-        Me.SpinBox32.Name = "SpinBox32"
+        Me.SpinBox32.Name = "Spin_Trans89"
         Me.SpinBox32.Location = New System.Drawing.Point(1510, 160)
         Me.Controls.Add(Me.SpinBox32)
         '
         'SpinBox31
         '
-        Me.SpinBox31.Name = "SpinBox31"
+        Me.SpinBox31.Name = "Spin_Trans90"
         Me.SpinBox31.Location = New System.Drawing.Point(1510, 190)
         Me.Controls.Add(Me.SpinBox31)
         '
         'SpinBox33
         '
-        Me.SpinBox33.Name = "SpinBox33"
+        Me.SpinBox33.Name = "Spin_Trans91"
         Me.SpinBox33.Location = New System.Drawing.Point(1510, 220)
         Me.Controls.Add(Me.SpinBox33)
         '
         'SpinBox46
         '
-        Me.SpinBox46.Name = "SpinBox46"
+        Me.SpinBox46.Name = "Spin_Trans92"
         Me.SpinBox46.Location = New System.Drawing.Point(1510, 250)
         Me.Controls.Add(Me.SpinBox46)
         '
         'SpinBox50
         '
-        Me.SpinBox50.Name = "SpinBox50"
+        Me.SpinBox50.Name = "Spin_Trans93"
         Me.SpinBox50.Location = New System.Drawing.Point(1510, 280)
         Me.Controls.Add(Me.SpinBox50)
         '
         'SpinBox47
         '
-        Me.SpinBox47.Name = "SpinBox47"
+        Me.SpinBox47.Name = "Spin_Trans94"
         Me.SpinBox47.Location = New System.Drawing.Point(1510, 310)
         Me.Controls.Add(Me.SpinBox47)
         '
         'SpinBox45
         '
-        Me.SpinBox45.Name = "SpinBox45"
+        Me.SpinBox45.Name = "Spin_Trans95"
         Me.SpinBox45.Location = New System.Drawing.Point(1510, 340)
         Me.Controls.Add(Me.SpinBox45)
         '
         'SpinBox49
         '
-        Me.SpinBox49.Name = "SpinBox49"
+        Me.SpinBox49.Name = "Spin_Trans96"
         Me.SpinBox49.Location = New System.Drawing.Point(1510, 370)
         Me.Controls.Add(Me.SpinBox49)
         '
         'SpinBox48
         '
-        Me.SpinBox48.Name = "SpinBox48"
+        Me.SpinBox48.Name = "Spin_Trans97"
         Me.SpinBox48.Location = New System.Drawing.Point(1510, 400)
         Me.Controls.Add(Me.SpinBox48)
         '
         'SpinBox44
         '
-        Me.SpinBox44.Name = "SpinBox44"
+        Me.SpinBox44.Name = "Spin_Trans98"
         Me.SpinBox44.Location = New System.Drawing.Point(1510, 430)
         Me.Controls.Add(Me.SpinBox44)
         '
         'SpinBox43
         '
-        Me.SpinBox43.Name = "SpinBox43"
+        Me.SpinBox43.Name = "Spin_Trans99"
         Me.SpinBox43.Location = New System.Drawing.Point(1510, 460)
         Me.Controls.Add(Me.SpinBox43)
         '
         'SpinBox42
         '
-        Me.SpinBox42.Name = "SpinBox42"
+        Me.SpinBox42.Name = "Spin_Trans100"
         Me.SpinBox42.Location = New System.Drawing.Point(1510, 490)
         Me.Controls.Add(Me.SpinBox42)
         '
         'SpinTrans101
         '
-        Me.SpinTrans101.Name = "SpinTrans101"
+        Me.SpinTrans101.Name = "Spin_Trans101"
         Me.SpinTrans101.Location = New System.Drawing.Point(1510, 520)
         Me.Controls.Add(Me.SpinTrans101)
+        '
+        'Btn_ChangeAll
+        '
+        Me.Btn_ChangeAll = New RenlevoControls.ButtonNC()
+        Me.Btn_ChangeAll.Name = "Btn_ChangeAll"
+        Me.Btn_ChangeAll.Location = New System.Drawing.Point(1360, 580)
+        Me.Controls.Add(Me.Btn_ChangeAll)
+        '
+        'Btn_OK
+        '
+        Me.Btn_OK = New System.Windows.Forms.Button()
+        Me.Btn_OK.Name = "Btn_OK"
+        Me.Btn_OK.Location = New System.Drawing.Point(1460, 580)
+        Me.Controls.Add(Me.Btn_OK)
+        '
+        'Btn_Cancel
+        '
+        Me.Btn_Cancel = New System.Windows.Forms.Button()
+        Me.Btn_Cancel.Name = "Btn_Cancel"
+        Me.Btn_Cancel.Location = New System.Drawing.Point(1560, 580)
+        Me.Controls.Add(Me.Btn_Cancel)
         '
         'FillFormatFrm
         '
