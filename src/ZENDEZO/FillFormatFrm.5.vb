@@ -13,7 +13,7 @@ Namespace ZENDEZO
             ' Nothing happens until OnFormatLoad has finished and set _isInitialized.
             If _isInitialized Then
                 Select Case CType(sender, ToolStripMenuItem).Name
-                    Case MenuResetDefault.Name
+                    Case Menu_ResetDefault.Name
                         If IsBulkMode Then
                             For g As Integer = 0 To GlobalSettings.DefaultEndIndex
                                 FillGroups.GroupIndex = g
@@ -38,7 +38,7 @@ Namespace ZENDEZO
                         End If
                         RefreshView()
 
-                    Case MenuLoadFillsFile.Name
+                    Case Menu_LoadFillsFile.Name
                         Dim openDialog As New OpenFileDialog
                         With openDialog
                             If IsBulkMode Then
@@ -78,7 +78,7 @@ Namespace ZENDEZO
                             End If
                         End With
 
-                    Case MenuLoadFactory.Name
+                    Case Menu_LoadFactory.Name
                         Dim factoryList As LegendStructures.FillList
                         ' The source here is factoryList after Reset, not
                         ' GlobalSettings.DefaultPadding as in the reset-to-default case.
@@ -96,7 +96,7 @@ Namespace ZENDEZO
                         Next
                         RefreshView()
 
-                    Case MenuSaveAsFile.Name
+                    Case Menu_SaveAsFile.Name
                         Dim saveDialog As New SaveFileDialog
                         With saveDialog
                             If IsBulkMode Then
@@ -145,18 +145,18 @@ Namespace ZENDEZO
                 If CType(sender, RadioButton).Checked Then
                     ' All three panels are hidden first so exactly one stays visible after the
                     ' Select.
-                    PanelSingleStyleGroupFills.Visible = False
+                    Panel_SingleStyleWGroupFills.Visible = False
                     PanelToolbar.Visible = False
                     PanelContent.Visible = False
                     Select Case CType(sender, RadioButton).Name
-                        Case RadioSingleFill.Name
+                        Case Radio_SingleFill.Name
                             PanelToolbar.Visible = True
                             FillGroups.FormatSource = Enums._ObjectFormatSource.SingleBase
-                        Case RadioMultipleFills.Name
+                        Case Radio_MultipleFills.Name
                             PanelContent.Visible = True
                             FillGroups.FormatSource = Enums._ObjectFormatSource.Multiple
-                        Case RadioSingleStyleGroupFills.Name
-                            PanelSingleStyleGroupFills.Visible = True
+                        Case Radio_SingleStyleWGroupFills.Name
+                            Panel_SingleStyleWGroupFills.Visible = True
                             FillGroups.FormatSource = Enums._ObjectFormatSource.Group
                     End Select
                     RefreshView()

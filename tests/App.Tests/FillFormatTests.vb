@@ -8,14 +8,44 @@ Public Class FillFormatTests
 
     <Fact>
     Public Sub OkGivesTheBarChartsGroupTheChosenFill()
-        ' What the start sets before any plot: default colours and fills, the fill table.
+        Dim plot As ZENDEZO.BarChartFrm = OpenBarChart(ZENDEZO.Enums._ObjectFormatSource.Multiple)
+        Dim group2 As Integer = AxisHelper.SelectFillFormat(2, plot.Chart.BarS.FillGroups).Fill.SolidColor.ToArgb()
+        PickGroupOneFillAndPressOk(plot, False)
+
+        ' The 16th fill of the start's fill table is solid -14746112 (&HFF20FF00: red 32, green 255, blue 0).
+        Assert.Equal(-14746112, AxisHelper.SelectFillFormat(1, plot.Chart.BarS.FillGroups).Fill.SolidColor.ToArgb())
+        Assert.Equal(group2, AxisHelper.SelectFillFormat(2, plot.Chart.BarS.FillGroups).Fill.SolidColor.ToArgb())
+    End Sub
+
+    ''' <summary>
+    ''' A one-factor bar chart of the second kind starts with one base fill for every bar
+    ''' (SingleBase); ticking "multiple fills" in the dialog switches the chart to a fill per group,
+    ''' so group 1's pick shows on group 1's bars and group 0 keeps the base fill.
+    ''' </summary>
+    <Fact>
+    Public Sub MultipleFillsOptionGivesEachGroupItsOwnFill()
+        Dim plot As ZENDEZO.BarChartFrm = OpenBarChart(ZENDEZO.Enums._ObjectFormatSource.SingleBase)
+        Dim base As Integer = AxisHelper.SelectFillFormat(1, plot.Chart.BarS.FillGroups).Fill.SolidColor.ToArgb()
+        PickGroupOneFillAndPressOk(plot, True)
+
+        Assert.Equal(ZENDEZO.Enums._ObjectFormatSource.Multiple, plot.Chart.BarS.FillGroups.FormatSource)
+        Assert.Equal(-14746112, AxisHelper.SelectFillFormat(1, plot.Chart.BarS.FillGroups).Fill.SolidColor.ToArgb())
+        Assert.Equal(base, AxisHelper.SelectFillFormat(0, plot.Chart.BarS.FillGroups).Fill.SolidColor.ToArgb())
+    End Sub
+
+    ''' <summary>The bar chart with the start's colours and fills and its bar fills as BarChartRenderer sets them.</summary>
+    Private Shared Function OpenBarChart(ByVal source As ZENDEZO.Enums._ObjectFormatSource) As ZENDEZO.BarChartFrm
         GlobalSettings.DefaultMargin.Initialize(0)
         GlobalSettings.DefaultPadding.Reset()
         GlobalSettings.DefaultGraphicsStyle.Initialize()
         Dim plot As ZENDEZO.BarChartFrm = AppHost.Forms.BarChartFrm
         plot.FormType = ZENDEZO.Enums._FormType.BarChartFrm1
-        plot.Chart.BarS.FillGroups.Initialize(ZENDEZO.Enums._ObjectNumType.Group, ZENDEZO.Enums._ObjectFormatSource.Multiple, System.Drawing.Color.Red, 0)
-        Dim group2 As Integer = AxisHelper.SelectFillFormat(2, plot.Chart.BarS.FillGroups).Fill.SolidColor.ToArgb()
+        plot.Chart.BarS.FillGroups.Initialize(ZENDEZO.Enums._ObjectNumType.Group, source, System.Drawing.Color.Yellow, 0)
+        Return plot
+    End Function
+
+    ''' <summary>The plot's fill button (ShowFillDialog3); in the dialog group 1's pick of fill 16, then OK.</summary>
+    Private Shared Sub PickGroupOneFillAndPressOk(ByVal plot As ZENDEZO.BarChartFrm, ByVal tickMultiple As Boolean)
         Dim dialog As ZENDEZO.FillFormatFrm = AppHost.Forms.FillFormatFrm
         AddHandler dialog.Shown,
             Sub()
@@ -23,16 +53,13 @@ Public Class FillFormatTests
                 Do While dialog.UpdateTimer.Enabled
                     System.Windows.Forms.Application.DoEvents()
                 Loop
+                If tickMultiple Then dialog.Radio_MultipleFills.Checked = True
                 ' Group 1's button is FormatSplitButton02 (CreateSplitButtons).
                 dialog.FormatSplitButton02.ShowWindow()
                 dialog.FormatSplitButton02.DDWT.Controls.OfType(Of System.Windows.Forms.Button)().First(Function(b) Equals(b.Tag, 16)).PerformClick()
                 dialog.Btn_OK.PerformClick()
             End Sub
         AxisHelper.ShowFillDialog3("", plot.Chart.BarS.FillGroups, plot.FormType)
-
-        ' The 16th fill of the start's fill table is solid -14746112 (&HFF20FF00: red 32, green 255, blue 0).
-        Assert.Equal(-14746112, AxisHelper.SelectFillFormat(1, plot.Chart.BarS.FillGroups).Fill.SolidColor.ToArgb())
-        Assert.Equal(group2, AxisHelper.SelectFillFormat(2, plot.Chart.BarS.FillGroups).Fill.SolidColor.ToArgb())
     End Sub
 
 End Class
