@@ -33,6 +33,44 @@ Public Class FillFormatTests
         Assert.Equal(base, AxisHelper.SelectFillFormat(0, plot.Chart.BarS.FillGroups).Fill.SolidColor.ToArgb())
     End Sub
 
+    ''' <summary>
+    ''' The dialog's change-all button opens the defaults window (AxisHelper.ShowFillDefaultsDialog):
+    ''' the user ticks transparency, sets 40 and presses OK there, then OK in the fill dialog; every
+    ''' group 1 to DefaultStartIndex of the bar chart takes 40 and group 0 keeps its own.
+    ''' </summary>
+    <Fact>
+    Public Sub ChangeAllGivesEveryGroupTheTickedTransparency()
+        Dim plot As ZENDEZO.BarChartFrm = OpenBarChart(ZENDEZO.Enums._ObjectFormatSource.Multiple)
+        Dim group0 As Integer = plot.Chart.BarS.FillGroups.Group(0).Transparency
+        Dim dialog As ZENDEZO.FillFormatFrm = AppHost.Forms.FillFormatFrm
+        ' The defaults window is modal inside the dialog's button click, so a timer finds it once shown.
+        Dim waitDefaults As New System.Windows.Forms.Timer With {.Interval = 20}
+        AddHandler waitDefaults.Tick,
+            Sub()
+                Dim defaults As ZENDEZO.FillDefaultFrm = System.Windows.Forms.Application.OpenForms.OfType(Of ZENDEZO.FillDefaultFrm)().FirstOrDefault()
+                If defaults Is Nothing OrElse Not defaults.Visible Then Return
+                waitDefaults.Stop()
+                defaults.Check_Transparency.Checked = True
+                defaults.Spin_Transparency.Value = 40
+                defaults.Btn_OK.PerformClick()
+            End Sub
+        AddHandler dialog.Shown,
+            Sub()
+                Do While dialog.UpdateTimer.Enabled
+                    System.Windows.Forms.Application.DoEvents()
+                Loop
+                waitDefaults.Start()
+                dialog.Btn_ChangeAll.PerformClick()
+                dialog.Btn_OK.PerformClick()
+            End Sub
+        AxisHelper.ShowFillDialog3("", plot.Chart.BarS.FillGroups, plot.FormType)
+
+        For Each g As Integer In {1, 50, GlobalSettings.DefaultStartIndex}
+            Assert.Equal(40, AxisHelper.SelectFillFormat(g, plot.Chart.BarS.FillGroups).Transparency)
+        Next
+        Assert.Equal(group0, AxisHelper.SelectFillFormat(0, plot.Chart.BarS.FillGroups).Transparency)
+    End Sub
+
     ''' <summary>The bar chart with the start's colours and fills and its bar fills as BarChartRenderer sets them.</summary>
     Private Shared Function OpenBarChart(ByVal source As ZENDEZO.Enums._ObjectFormatSource) As ZENDEZO.BarChartFrm
         GlobalSettings.DefaultMargin.Initialize(0)
