@@ -13,7 +13,7 @@ Namespace ZENDEZO
             ' Nothing happens until OnFormatLoad has finished and set _isInitialized.
             If _isInitialized Then
                 Select Case CType(sender, ToolStripMenuItem).Name
-                    Case MenuResetDefault.Name
+                    Case Menu_ResetDefault.Name
                         If IsBulkMode Then
                             For g As Integer = 0 To GlobalSettings.DefaultEndIndex
                                 FillGroups.GroupIndex = g
@@ -38,7 +38,7 @@ Namespace ZENDEZO
                         End If
                         RefreshView()
 
-                    Case MenuLoadFillsFile.Name
+                    Case Menu_LoadFillsFile.Name
                         Dim openDialog As New OpenFileDialog
                         With openDialog
                             If IsBulkMode Then
@@ -78,7 +78,7 @@ Namespace ZENDEZO
                             End If
                         End With
 
-                    Case MenuLoadFactory.Name
+                    Case Menu_LoadFactory.Name
                         Dim factoryList As LegendStructures.FillList
                         ' The source here is factoryList after Reset, not
                         ' GlobalSettings.DefaultPadding as in the reset-to-default case.
@@ -96,7 +96,7 @@ Namespace ZENDEZO
                         Next
                         RefreshView()
 
-                    Case MenuSaveAsFile.Name
+                    Case Menu_SaveAsFile.Name
                         Dim saveDialog As New SaveFileDialog
                         With saveDialog
                             If IsBulkMode Then
@@ -145,18 +145,18 @@ Namespace ZENDEZO
                 If CType(sender, RadioButton).Checked Then
                     ' All three panels are hidden first so exactly one stays visible after the
                     ' Select.
-                    PanelSingleStyleGroupFills.Visible = False
+                    Panel_SingleStyleWGroupFills.Visible = False
                     PanelToolbar.Visible = False
                     PanelContent.Visible = False
                     Select Case CType(sender, RadioButton).Name
-                        Case RadioSingleFill.Name
+                        Case Radio_SingleFill.Name
                             PanelToolbar.Visible = True
                             FillGroups.FormatSource = Enums._ObjectFormatSource.SingleBase
-                        Case RadioMultipleFills.Name
+                        Case Radio_MultipleFills.Name
                             PanelContent.Visible = True
                             FillGroups.FormatSource = Enums._ObjectFormatSource.Multiple
-                        Case RadioSingleStyleGroupFills.Name
-                            PanelSingleStyleGroupFills.Visible = True
+                        Case Radio_SingleStyleWGroupFills.Name
+                            Panel_SingleStyleWGroupFills.Visible = True
                             FillGroups.FormatSource = Enums._ObjectFormatSource.Group
                     End Select
                     RefreshView()
@@ -226,17 +226,19 @@ Namespace ZENDEZO
             End If
         End Sub
 
-        Private Sub OnCancelClick(sender As Object, e As EventArgs)
-            IsAccepted = False
-            Close()
-        End Sub
-
-        Private Sub OnOkClick(sender As Object, e As EventArgs)
+        Private Sub OnCancelClick(sender As Object, e As EventArgs) Handles Btn_Cancel.Click
+            ' As FillDefaultFrm's FillEnabled: True (the start value) keeps the caller's fills, and
+            ' only OK's False hands the edited FillGroups back (AxisHelper.ShowFillDialog).
             IsAccepted = True
             Close()
         End Sub
 
-        Private Sub OnFormatLoad(sender As Object, e As EventArgs)
+        Private Sub OnOkClick(sender As Object, e As EventArgs) Handles Btn_OK.Click
+            IsAccepted = False
+            Close()
+        End Sub
+
+        Private Sub OnFormatLoad(sender As Object, e As EventArgs) Handles Btn_ChangeAll.Click
             Dim title As String = StringTable.ReadString(180007)
             _isInitialized = False
             ' _isInitialized stays False while ShowFillDefaultsDialog runs, so any guarded handler
@@ -250,7 +252,7 @@ Namespace ZENDEZO
             ChartHelpers.SetSplitPanelCollapse(_selectedStyleIndex, MainSplitter)
         End Sub
 
-        Private Sub OnSplitterMoved(sender As Object, e As SplitterEventArgs)
+        Private Sub OnSplitterMoved(sender As Object, e As SplitterEventArgs) Handles MainSplitter.SplitterMoved
             If _isInitialized Then
                 ' The splitter may not go past _selectedPageIndex. The clamped distance is kept in
                 ' _selectedStyleIndex so Resize can reapply the same collapse.
@@ -262,7 +264,7 @@ Namespace ZENDEZO
             End If
         End Sub
 
-        Private Sub OnFormShown(sender As Object, e As EventArgs)
+        Private Sub OnFormShown(sender As Object, e As EventArgs) Handles UpdateTimer.Tick
             UpdateTimer.Enabled = False
             ' This is guarded so each handler is attached once; a second AddHandler would make the
             ' event call the handler twice.
