@@ -1,0 +1,47 @@
+Imports System.Drawing
+
+''' <summary>
+''' The violin plot dialog's defaults (PanelFrm's plot button for form type ViolinPlotFrm2 opens
+''' ViolinPlotFrm, whose load runs ViolinPlotStructure.Initialize): the histogram, dot plot and
+''' percentile segments take the default group colours, the palette codes 0, 174, 80, ... turned
+''' into colours by ColorBuilder at the saturation, lightness and alpha each step gives.
+''' </summary>
+Public Class PlotColourTests
+
+    <Fact>
+    Public Sub ViolinPlotDefaultsColourTheGroupsFromThePaletteCodes()
+        ' What the start sets before any plot: number format, default colours, fills, lines.
+        Values.NumberFormat = Globalization.CultureInfo.CurrentCulture.NumberFormat
+        GlobalSettings.DefaultMargin.Initialize(0)
+        GlobalSettings.DefaultPadding.Reset()
+        GlobalSettings.TitleAlignment.ResetLines()
+        GlobalSettings.PageDimension.FillSymbols()
+
+        ' The form's load step, as ViolinPlotFrm runs it for raw data. Under the blank string
+        ' store the defaults stop at the axes' number format (StrDup of an empty store string),
+        ' after the colour steps.
+        Dim violin As LegendRenderer.ViolinPlotStructure
+        Try
+            violin.Initialize(ZENDEZO.Enums._FormType.ViolinPlotFrm2, ZENDEZO.Enums._ProcDataInputType.RawDataSubject)
+        Catch ex As ArgumentException
+        End Try
+
+        ' Hue code h on the 0-255 wheel is h/256 of the turn; groups 1 and 2 take codes 0 and 174.
+        ' Histogram (saturation 255, lightness 106): q = 2 x 106 = 212, p = 0. Code 0 is pure red,
+        ' (212, 0, 0); code 174 (0.6797 of the turn) is blue with a little red: red 212 x 6 x
+        ' (0.6797 - 2/3) = 16.56, so (17, 0, 212).
+        With violin.HP.Histo.FillG
+            Assert.Equal(Color.FromArgb(255, 212, 0, 0).ToArgb(), .Group(1).Fill.SolidColor.ToArgb())
+            Assert.Equal(Color.FromArgb(255, 17, 0, 212).ToArgb(), .Group(2).Fill.SolidColor.ToArgb())
+        End With
+        ' Dot plot (full saturation, lightness 128, alpha 78): q = 255, p = 2 x 128 - 255 = 1, so
+        ' code 0 is (255, 1, 1) at alpha 78.
+        Assert.Equal(Color.FromArgb(78, 255, 1, 1).ToArgb(), violin.DotPlot.Group(1).Fill.SolidColor.ToArgb())
+        ' Percentile segments (saturation 144, lightness 128): q x 255 = 128 + 144 - 128 x 144 / 255
+        ' = 199.72 and p x 255 = 256 - 199.72 = 56.28, so code 0 is (200, 56, 56) in every
+        ' segment 1 to 15.
+        Assert.Equal(Color.FromArgb(255, 200, 56, 56).ToArgb(), violin.PTile.Seg(1).FillGroups.Group(1).Fill.SolidColor.ToArgb())
+        Assert.Equal(Color.FromArgb(255, 200, 56, 56).ToArgb(), violin.PTile.Seg(15).FillGroups.Group(1).Fill.SolidColor.ToArgb())
+    End Sub
+
+End Class
