@@ -57,23 +57,14 @@ Public Class ControlChartTests
         For row As Integer = 0 To column.Length - 1
             grid.Sheet.SetValue(row, 0, column(row))
         Next
-        ' The report windows as AutoReportModule.InitializeOutputFrames makes them, not shown, and
-        ' the run marked so that RestoreOutputView leaves the window hidden.
-        GlobalSettings.LastOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opStandardPrint, 0)
-        GlobalSettings.ActiveOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opGenerateOutput, 0)
-        GlobalSettings.IsProbabilityCalculated = True
+        ProcedureRun.OpenReportWindows()
 
         ' The slots the entry reads: measurement column 1 (1) without a label column (2), all rows
         ' (4 and 8 = 0), 2-sigma primary limits and no secondary or 1-sigma ones (12, 13, 15), no
         ' specification limits or target (33 to 35), computed mean and sigma (36, 39 = 0), the
         ' group statistics (46), the run report (48) and the chart (49) with no saved settings (64)
         ' and no editor (65 = 0).
-        Dim panel As New ZENDEZO.PanelFrm
-        ReDim panel.PanelObjects(330)
-        For slot As Integer = 0 To 330
-            ReDim panel.PanelObjects(slot).V(0)
-            panel.PanelObjects(slot).V(0) = 0
-        Next
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(330)
         For Each textSlot As Integer In {2, 33, 34, 35, 42, 43, 166}
             panel.PanelObjects(textSlot).V(0) = ""
         Next

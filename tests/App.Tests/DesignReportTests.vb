@@ -28,9 +28,7 @@ Public Class DesignReportTests
         Dim grid As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
         grid.WorkBooks_Init()
         grid.Sheet.ClearRange(0, 0, grid.Sheet.RowCount, grid.Sheet.ColumnCount, True)
-        GlobalSettings.LastOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opStandardPrint, 0)
-        GlobalSettings.ActiveOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opGenerateOutput, 0)
-        GlobalSettings.IsProbabilityCalculated = True
+        ProcedureRun.OpenReportWindows()
 
         ' The slots its entry reads: data column 1 by stage column 2, 2 looks (54), design 1
         ' (41 = 0) with the upper alternative (64 = 1), spending function 1 (85), alpha (70) and
@@ -38,12 +36,7 @@ Public Class DesignReportTests
         ' (6 = 0); the design scenario (17), the simulated table (173) with the report in full
         ' (315 = 0), 20 trials (320), a trial stopping at its first crossing (321 = 0), and the
         ' seed (39) taken because its switch (312) is on.
-        Dim panel As New ZENDEZO.PanelFrm
-        ReDim panel.PanelObjects(340)
-        For slot As Integer = 0 To 340
-            ReDim panel.PanelObjects(slot).V(0)
-            panel.PanelObjects(slot).V(0) = 0
-        Next
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(340)
         For Each textSlot As Integer In {5, 7, 8, 20, 58, 59, 60, 61, 316, 317, 318, 319, 327, 328}
             panel.PanelObjects(textSlot).V(0) = ""
         Next

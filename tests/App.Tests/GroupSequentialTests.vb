@@ -14,35 +14,16 @@ Public Class GroupSequentialTests
         ' z = Phi^-1(1 - 0.0015253) = 2.9626. The second spends the remaining 0.0234747 given the
         ' first, with the looks' z values correlated Sqrt(0.5): 1.9686, as published for this
         ' design (Lan and DeMets 1983; gsDesign's sfLDOF with k = 2, test.type = 1: 2.9626, 1.9686).
-        ' What the start sets: the data window's sheets, the message table's size, the precision
-        ' exponent of the options window and the report font. The data columns named in the panel
-        ' are empty, so the report is the design alone.
-        GlobalSettings.FirstRowIndex = 10
-        ReDim GlobalSettings.UpdateMessages(1000)
-        GlobalSettings.PlotTop = -12
-        GlobalSettings.PlotRatio = 10 ^ GlobalSettings.PlotTop
-        GlobalSettings.CurrentTextLine.Font.FontName = System.Drawing.SystemFonts.DefaultFont.Name
-        GlobalSettings.CurrentTextLine.Font.Size = 10
-        Dim grid As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
-        grid.WorkBooks_Init()
-        ' The design reads no data: its two columns are empty, whatever an earlier test typed there.
-        grid.Sheet.ClearRange(0, 0, grid.Sheet.RowCount, grid.Sheet.ColumnCount, True)
-        ' The report windows as AutoReportModule.InitializeOutputFrames makes them, not shown, and
-        ' the run marked so that RestoreOutputView leaves the window hidden.
-        GlobalSettings.LastOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opStandardPrint, 0)
-        GlobalSettings.ActiveOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opGenerateOutput, 0)
-        GlobalSettings.IsProbabilityCalculated = True
+        ' What the start sets. The design reads no data: its two columns are empty, whatever an
+        ' earlier test typed there, so the report is the design alone.
+        ProcedureRun.StartWithEmptySheet()
+        ProcedureRun.OpenReportWindows()
 
         ' No layout case builds panel 517; the slots are those its entry reads: data column 1 by
         ' stage column 2, 2 looks (54), design 1 (41 = 0) with the upper alternative (64 = 1),
         ' spending function 1 (85), alpha (70) and beta (71), mean 1 against 0 (69, 74), sigma 1
         ' (114), N 100 (116), equal spacing (6 = 0); the text slots empty.
-        Dim panel As New ZENDEZO.PanelFrm
-        ReDim panel.PanelObjects(330)
-        For slot As Integer = 0 To 330
-            ReDim panel.PanelObjects(slot).V(0)
-            panel.PanelObjects(slot).V(0) = 0
-        Next
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(330)
         For Each textSlot As Integer In {5, 7, 8, 20, 58, 59, 60, 61, 316, 317, 318, 319}
             panel.PanelObjects(textSlot).V(0) = ""
         Next
@@ -85,7 +66,8 @@ Public Class GroupSequentialTests
         ' Information of a difference of means: n1 n2 / (n2 s1^2 + n1 s2^2) = 2500 / (200 + 50) = 10
         ' at the last look; the first look, at fraction 0.5 with 25 a group, 625 / 125 = 5. A row
         ' reads look, planned and actual fraction, planned and actual information, N1, N2, sigmas.
-        StartDesignRun()
+        ProcedureRun.StartWithEmptySheet()
+        ProcedureRun.OpenReportWindows()
         Dim panel As ZENDEZO.PanelFrm = NewDesignPanel()
         panel.PanelObjects(54).V(0) = 2
         panel.PanelObjects(64).V(0) = 1
@@ -120,7 +102,8 @@ Public Class GroupSequentialTests
         ' Unpooled variance of p1 - p2 (the procedure's VarEstType 1): 0.25 / 100 + 0.21 / 100 =
         ' 0.0046, so the maximum information is 1 / 0.0046 = 217.3913; the first look, at
         ' fraction 0.5, 108.6957.
-        StartDesignRun()
+        ProcedureRun.StartWithEmptySheet()
+        ProcedureRun.OpenReportWindows()
         Dim panel As ZENDEZO.PanelFrm = NewDesignPanel()
         panel.PanelObjects(54).V(0) = 2
         panel.PanelObjects(64).V(0) = 1
@@ -154,7 +137,8 @@ Public Class GroupSequentialTests
         ' 0.05 ln(1.572761) = 0.0226416, 0.0113208 a side, so the first boundaries are
         ' +-Phi^-1(1 - 0.0113208) = +-2.279428. The last look spends 0.05 - 0.05 ln(2.145521) =
         ' 0.0118309, 0.05 in all. A one-sided copy of the looks would give 2.002014 and spend 0.10.
-        StartDesignRun()
+        ProcedureRun.StartWithEmptySheet()
+        ProcedureRun.OpenReportWindows()
         Dim panel As ZENDEZO.PanelFrm = NewDesignPanel()
         panel.PanelObjects(41).V(0) = 1
         panel.PanelObjects(54).V(0) = 3
@@ -179,30 +163,9 @@ Public Class GroupSequentialTests
         Assert.Contains("310.01183087", report)
     End Sub
 
-    ''' <summary>What the start sets before a design runs, and report windows that stay hidden.</summary>
-    Private Sub StartDesignRun()
-        GlobalSettings.FirstRowIndex = 10
-        ReDim GlobalSettings.UpdateMessages(1000)
-        GlobalSettings.PlotTop = -12
-        GlobalSettings.PlotRatio = 10 ^ GlobalSettings.PlotTop
-        GlobalSettings.CurrentTextLine.Font.FontName = System.Drawing.SystemFonts.DefaultFont.Name
-        GlobalSettings.CurrentTextLine.Font.Size = 10
-        Dim grid As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
-        grid.WorkBooks_Init()
-        grid.Sheet.ClearRange(0, 0, grid.Sheet.RowCount, grid.Sheet.ColumnCount, True)
-        GlobalSettings.LastOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opStandardPrint, 0)
-        GlobalSettings.ActiveOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opGenerateOutput, 0)
-        GlobalSettings.IsProbabilityCalculated = True
-    End Sub
-
     ''' <summary>A procedure panel with every slot 0, the text slots empty, data column 1 by column 2.</summary>
     Private Function NewDesignPanel() As ZENDEZO.PanelFrm
-        Dim panel As New ZENDEZO.PanelFrm
-        ReDim panel.PanelObjects(340)
-        For slot As Integer = 0 To 340
-            ReDim panel.PanelObjects(slot).V(0)
-            panel.PanelObjects(slot).V(0) = 0
-        Next
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(340)
         For Each textSlot As Integer In {5, 7, 8, 20, 21, 58, 59, 60, 61, 316, 317, 318, 319}
             panel.PanelObjects(textSlot).V(0) = ""
         Next

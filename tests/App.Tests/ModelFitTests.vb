@@ -13,37 +13,20 @@ Public Class ModelFitTests
         ' Sqrt(32 / 7) = 2.1381. Percentiles sit at p * (n + 1) in the sorted values: the median at
         ' 4.5, halfway between 4 and 5, so 4.5; the quartiles at 2.25 (between 4 and 4: 4) and 6.75
         ' (5 + 0.75 * (7 - 5) = 6.5), so the interquartile range is 2.5. Minimum 2, maximum 9.
-        ' What the start sets: the data window's columns and sheets, the message table's size, the
-        ' precision exponent of the options window and the report font.
-        GlobalSettings.FirstRowIndex = 10
-        ReDim GlobalSettings.UpdateMessages(1000)
-        GlobalSettings.PlotTop = -12
-        GlobalSettings.PlotRatio = 10 ^ GlobalSettings.PlotTop
-        GlobalSettings.CurrentTextLine.Font.FontName = System.Drawing.SystemFonts.DefaultFont.Name
-        GlobalSettings.CurrentTextLine.Font.Size = 10
-        Dim grid As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
-        grid.WorkBooks_Init()
-        ' A blank sheet, as a new data file opens: other tests type into the same window.
-        grid.Sheet.ClearRange(0, 0, grid.Sheet.RowCount, grid.Sheet.ColumnCount, True)
+        ' What the start sets, on a blank sheet, as a new data file opens: other tests type into
+        ' the same window.
+        Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
         ' Row 4 is left blank: a missing value, which the statistics skip.
         Dim values() As Double = {2, 4, 4, 4, 5, 5, 7, 9}
         For row As Integer = 0 To 7
             grid.Sheet.SetValue(If(row < 3, row, row + 1), 0, values(row))
         Next
-        ' The report windows as AutoReportModule.InitializeOutputFrames makes them, not shown.
-        GlobalSettings.LastOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opStandardPrint, 0)
-        GlobalSettings.ActiveOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opGenerateOutput, 0)
-        GlobalSettings.IsProbabilityCalculated = True
+        ProcedureRun.OpenReportWindows()
 
         ' The slots procedure 24's panel (ControlLayoutBuilder.BuildDialogPage, Case 24) fills and
         ' its entry reads: column 1, no transformation, no break variables, the descriptive
         ' statistics table alone, the first (general) entry of each number format list.
-        Dim panel As New ZENDEZO.PanelFrm
-        ReDim panel.PanelObjects(98)
-        For slot As Integer = 0 To 98
-            ReDim panel.PanelObjects(slot).V(0)
-            panel.PanelObjects(slot).V(0) = 0
-        Next
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(98)
         panel.PanelObjects(1).V(0) = "1"
         For slot As Integer = 4 To 8
             panel.PanelObjects(slot).V(0) = ""
@@ -70,33 +53,18 @@ Public Class ModelFitTests
         ' Group 2: n 4, mean 7, median at 2.5: 6 + 0.5 * 2 = 7, standard deviation
         ' Sqrt(20 / 3) = 2.58198889747161, quartiles at 1.25 (4.5) and 3.75 (9.5), so IQR 5, range
         ' 4 to 10.
-        GlobalSettings.FirstRowIndex = 10
-        ReDim GlobalSettings.UpdateMessages(1000)
-        GlobalSettings.PlotTop = -12
-        GlobalSettings.PlotRatio = 10 ^ GlobalSettings.PlotTop
-        GlobalSettings.CurrentTextLine.Font.FontName = System.Drawing.SystemFonts.DefaultFont.Name
-        GlobalSettings.CurrentTextLine.Font.Size = 10
-        Dim grid As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
-        grid.WorkBooks_Init()
         ' A blank sheet, as a new data file opens: other tests type into the same window.
-        grid.Sheet.ClearRange(0, 0, grid.Sheet.RowCount, grid.Sheet.ColumnCount, True)
+        Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
         Dim values() As Double = {1, 4, 2, 6, 3, 8, 10}
         Dim groups() As Double = {1, 2, 1, 2, 1, 2, 2}
         For row As Integer = 0 To 6
             grid.Sheet.SetValue(row, 0, values(row))
             grid.Sheet.SetValue(row, 1, groups(row))
         Next
-        GlobalSettings.LastOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opStandardPrint, 0)
-        GlobalSettings.ActiveOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opGenerateOutput, 0)
-        GlobalSettings.IsProbabilityCalculated = True
+        ProcedureRun.OpenReportWindows()
 
         ' As above, with column 2 in the first break slot.
-        Dim panel As New ZENDEZO.PanelFrm
-        ReDim panel.PanelObjects(98)
-        For slot As Integer = 0 To 98
-            ReDim panel.PanelObjects(slot).V(0)
-            panel.PanelObjects(slot).V(0) = 0
-        Next
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(98)
         panel.PanelObjects(1).V(0) = "1"
         For slot As Integer = 4 To 8
             panel.PanelObjects(slot).V(0) = ""

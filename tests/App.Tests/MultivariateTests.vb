@@ -42,37 +42,19 @@ Public Class MultivariateTests
     ''' returns the report window's text.
     ''' </summary>
     Private Shared Function RunProcedure44(x() As Double, y() As Double, z() As Double) As String
-        ' What the start sets: the data window's sheets, the message table's size, the precision
-        ' exponent of the options window and the report font.
-        GlobalSettings.FirstRowIndex = 10
-        ReDim GlobalSettings.UpdateMessages(1000)
-        GlobalSettings.PlotTop = -12
-        GlobalSettings.PlotRatio = 10 ^ GlobalSettings.PlotTop
-        GlobalSettings.CurrentTextLine.Font.FontName = System.Drawing.SystemFonts.DefaultFont.Name
-        GlobalSettings.CurrentTextLine.Font.Size = 10
-        Dim grid As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
-        grid.WorkBooks_Init()
-        grid.Sheet.ClearRange(0, 0, grid.Sheet.RowCount, grid.Sheet.ColumnCount, True)
+        ' What the start sets, with the data window emptied.
+        Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
         For row As Integer = 0 To UBound(x)
             grid.Sheet.SetValue(row, 0, x(row))
             grid.Sheet.SetValue(row, 1, y(row))
             If z IsNot Nothing Then grid.Sheet.SetValue(row, 2, z(row))
         Next
-        ' The report windows as AutoReportModule.InitializeOutputFrames makes them, not shown, and
-        ' the run marked so that RestoreOutputView leaves the window hidden.
-        GlobalSettings.LastOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opStandardPrint, 0)
-        GlobalSettings.ActiveOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opGenerateOutput, 0)
-        GlobalSettings.IsProbabilityCalculated = True
+        ProcedureRun.OpenReportWindows()
 
         ' The slots the entry reads: the first list column 1 (3), the second column 2 (4), the
         ' partialled variables (5), tolerance 1E-6 (6), one canonical pair (8), the test section
         ' alone (14), no plots and no scores stored (69, 70); the labels (1, 2) empty.
-        Dim panel As New ZENDEZO.PanelFrm
-        ReDim panel.PanelObjects(80)
-        For slot As Integer = 0 To 80
-            ReDim panel.PanelObjects(slot).V(0)
-            panel.PanelObjects(slot).V(0) = 0
-        Next
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(80)
         For Each textSlot As Integer In {1, 2, 5}
             panel.PanelObjects(textSlot).V(0) = ""
         Next

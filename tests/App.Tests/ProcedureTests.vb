@@ -14,40 +14,21 @@ Public Class ProcedureTests
         ' of the difference Sqrt(2.5 * (1/5 + 1/5)) = 1, so t = (6 - 3) / 1 = 3 on 8 df. For even
         ' df, P(T > t) = 1/2 - 1/2 * Sqrt(1 - x) * (1 + x/2 + 3x^2/8 + 5x^3/16) with
         ' x = 8 / (8 + 9) = 0.470588: 1/2 - 1/2 * 0.727607 * 1.350910 = 0.0085.
-        ' What the start sets: the data window's columns, sheets and per-column variable info, the
-        ' message table's size (its texts, like all the program's text, are blank here), the
-        ' precision exponent of the options window and the report font.
-        GlobalSettings.FirstRowIndex = 10
-        ReDim GlobalSettings.UpdateMessages(1000)
-        GlobalSettings.PlotTop = -12
-        GlobalSettings.PlotRatio = 10 ^ GlobalSettings.PlotTop
-        GlobalSettings.CurrentTextLine.Font.FontName = System.Drawing.SystemFonts.DefaultFont.Name
-        GlobalSettings.CurrentTextLine.Font.Size = 10
-        Dim grid As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
-        grid.WorkBooks_Init()
-        grid.Sheet.ClearRange(0, 0, grid.Sheet.RowCount, grid.Sheet.ColumnCount, True)
+        ' What the start sets, with the data window emptied (the message table's texts, like all the
+        ' program's text, are blank here).
+        Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
         For row As Integer = 0 To 4
             grid.Sheet.SetValue(row, 0, CDbl(row + 4))
             grid.Sheet.SetValue(row, 1, 1.0)
             grid.Sheet.SetValue(row + 5, 0, CDbl(row + 1))
             grid.Sheet.SetValue(row + 5, 1, 2.0)
         Next
-        ' The report windows as AutoReportModule.InitializeOutputFrames makes them, not shown: their
-        ' Load stops at menu names kept in the blank string store. For the same reason the run is
-        ' marked so that RestoreOutputView leaves the window hidden.
-        GlobalSettings.LastOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opStandardPrint, 0)
-        GlobalSettings.ActiveOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opGenerateOutput, 0)
-        GlobalSettings.IsProbabilityCalculated = True
+        ProcedureRun.OpenReportWindows()
 
         ' The slots procedure 414's panel (DialogLayoutBuilder, Case 414) fills and its entry reads:
         ' response column 1 grouped by column 2, 95% limits, alpha 0.05, the two-tailed choice,
         ' the statistics and t-test sections, no plots, the first entry of each number format list.
-        Dim panel As New ZENDEZO.PanelFrm
-        ReDim panel.PanelObjects(156)
-        For slot As Integer = 0 To 156
-            ReDim panel.PanelObjects(slot).V(0)
-            panel.PanelObjects(slot).V(0) = 0
-        Next
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(156)
         panel.PanelObjects(122).V(0) = ZENDEZO.Enums._InputType.RespColGrpCol
         panel.PanelObjects(63).V(0) = "1"
         panel.PanelObjects(126).V(0) = "2"

@@ -104,7 +104,7 @@ Public Class RankTestTests
         ' correlations (37 = 0), no rotation (3 = 0), a fixed number (6 = 0) of 1 component (7),
         ' alpha 0.05 (13), no label column (10), the eigenvalue table (19) and the row distances
         ' (34); nothing stored back (200, 201).
-        Dim panel As ZENDEZO.PanelFrm = NewPanel(209)
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(209)
         panel.PanelObjects(1).V(0) = "1"
         panel.PanelObjects(7).V(0) = "1"
         panel.PanelObjects(10).V(0) = ""
@@ -143,9 +143,7 @@ Public Class RankTestTests
             GlobalSettings.CurrentUserInfo.ScreenTwipsPerInchX = screen.DpiX
             GlobalSettings.CurrentUserInfo.ScreenTwipsPerInchY = screen.DpiY
         End Using
-        GlobalSettings.LastOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opStandardPrint, 0)
-        GlobalSettings.ActiveOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opGenerateOutput, 0)
-        GlobalSettings.IsProbabilityCalculated = True
+        ProcedureRun.OpenReportWindows()
     End Sub
 
     Private Shared Sub TypeColumns(ByVal first() As Double, ByVal second() As Double)
@@ -164,7 +162,7 @@ Public Class RankTestTests
     ''' and 95% limits (151); no section and no plot yet.
     ''' </summary>
     Private Shared Function PairedPanel() As ZENDEZO.PanelFrm
-        Dim panel As ZENDEZO.PanelFrm = NewPanel(172)
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(172)
         panel.PanelObjects(85).V(0) = "1"
         panel.PanelObjects(86).V(0) = "2"
         panel.PanelObjects(87).V(0) = "0"
@@ -172,16 +170,6 @@ Public Class RankTestTests
         panel.PanelObjects(89).V(0) = "0.05"
         panel.PanelObjects(151).V(0) = "95"
         panel.PanelObjects(165).V(0) = "0.05"
-        Return panel
-    End Function
-
-    Private Shared Function NewPanel(ByVal lastSlot As Integer) As ZENDEZO.PanelFrm
-        Dim panel As New ZENDEZO.PanelFrm
-        ReDim panel.PanelObjects(lastSlot)
-        For slot As Integer = 0 To lastSlot
-            ReDim panel.PanelObjects(slot).V(0)
-            panel.PanelObjects(slot).V(0) = 0
-        Next
         Return panel
     End Function
 

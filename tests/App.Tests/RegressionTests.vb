@@ -20,37 +20,20 @@ Public Class RegressionTests
         ' Stratum 1 (sequence 1's period 1, 10 12 14, mean 12 sd 2; sequence 2's period 2,
         ' 10 14 18, mean 14 sd 4): n 6, mean (12 + 14) / 2 = 13, standard error
         ' Sqrt(4/3 + 16/3) / 2 = 1.2909944.
-        GlobalSettings.FirstRowIndex = 10
-        ReDim GlobalSettings.UpdateMessages(1000)
-        GlobalSettings.PlotTop = -12
-        GlobalSettings.PlotRatio = 10 ^ GlobalSettings.PlotTop
-        GlobalSettings.CurrentTextLine.Font.FontName = System.Drawing.SystemFonts.DefaultFont.Name
-        GlobalSettings.CurrentTextLine.Font.Size = 10
-        Dim grid As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
-        grid.WorkBooks_Init()
-        grid.Sheet.ClearRange(0, 0, grid.Sheet.RowCount, grid.Sheet.ColumnCount, True)
+        Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
         Dim data(,) As Double = {{10, 12, 1}, {12, 16, 1}, {14, 20, 1}, {12, 10, 2}, {14, 14, 2}, {16, 18, 2}}
         For row As Integer = 0 To 5
             For col As Integer = 0 To 2
                 grid.Sheet.SetValue(row, col, data(row, col))
             Next
         Next
-        ' The report windows as AutoReportModule.InitializeOutputFrames makes them, not shown, and
-        ' the run marked so that RestoreOutputView leaves the window hidden.
-        GlobalSettings.LastOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opStandardPrint, 0)
-        GlobalSettings.ActiveOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opGenerateOutput, 0)
-        GlobalSettings.IsProbabilityCalculated = True
+        ProcedureRun.OpenReportWindows()
 
         ' The slots panel 145 (ControlLayoutBuilder2) fills and its entry reads: period 1, period 2
         ' and sequence columns 1 to 3, the sequence labels, 95% limits, the first table (12) and
         ' the test table (129), the first entry of each number format list, a zero null
         ' difference, two-sided.
-        Dim panel As New ZENDEZO.PanelFrm
-        ReDim panel.PanelObjects(200)
-        For slot As Integer = 0 To 200
-            ReDim panel.PanelObjects(slot).V(0)
-            panel.PanelObjects(slot).V(0) = 0
-        Next
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(200)
         panel.PanelObjects(1).V(0) = "1"
         panel.PanelObjects(2).V(0) = "2"
         panel.PanelObjects(3).V(0) = "3"

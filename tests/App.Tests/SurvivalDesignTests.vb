@@ -20,15 +20,7 @@ Public Class SurvivalDesignTests
         ' rate 2 / 34 = 0.0588235. Difference 0.0078431, error Sqrt(2 / 30^2 + 2 / 34^2) = 0.0628675,
         ' z = 0.1247566. The look's information 1 / (0.1^2 / 2 + 0.1^2 / 2) = 100 is 0.0242541 of
         ' the maximum.
-        GlobalSettings.FirstRowIndex = 10
-        ReDim GlobalSettings.UpdateMessages(1000)
-        GlobalSettings.PlotTop = -12
-        GlobalSettings.PlotRatio = 10 ^ GlobalSettings.PlotTop
-        GlobalSettings.CurrentTextLine.Font.FontName = System.Drawing.SystemFonts.DefaultFont.Name
-        GlobalSettings.CurrentTextLine.Font.Size = 10
-        Dim grid As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
-        grid.WorkBooks_Init()
-        grid.Sheet.ClearRange(0, 0, grid.Sheet.RowCount, grid.Sheet.ColumnCount, True)
+        Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
         ' Column 1 the look times; a row a subject: group (2), event (3), entry (4), exit (5).
         Dim subjects(,) As Double = {{1, 1, 0, 4}, {1, 0, 1, 20}, {1, 1, 2, 8}, {1, 0, 3, 20},
                                      {2, 1, 0, 6}, {2, 0, 1, 20}, {2, 1, 2, 10}, {2, 0, 3, 20}}
@@ -38,21 +30,14 @@ Public Class SurvivalDesignTests
                 grid.Sheet.SetValue(row, col + 1, subjects(row, col))
             Next
         Next
-        GlobalSettings.LastOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opStandardPrint, 0)
-        GlobalSettings.ActiveOutputForm = New ZENDEZO.OutputFrm(ImageFactory.OutputKind.opGenerateOutput, 0)
-        GlobalSettings.IsProbabilityCalculated = True
+        ProcedureRun.OpenReportWindows()
 
         ' The slots its entry reads: look times in column 1 (121), groups in 2 (126), events in 3
         ' (63), entry and exit in 4 and 5 (334, 335); 2 looks (54), 1 with data (337), design 1
         ' with the upper alternative (64 = 1), spending function 1 (85), alpha and beta (70, 71),
         ' hazards (69, 74), margin (372), N (116, 117), accrual 12 (342) with 50 % at mid-accrual
         ' (344), study time 24 (349), equal spacing (6 = 0), the brief report (315 = 1).
-        Dim panel As New ZENDEZO.PanelFrm
-        ReDim panel.PanelObjects(380)
-        For slot As Integer = 0 To 380
-            ReDim panel.PanelObjects(slot).V(0)
-            panel.PanelObjects(slot).V(0) = 0
-        Next
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(380)
         For Each textSlot As Integer In {5, 7, 8, 20, 21, 58, 59, 60, 61, 316, 317, 318, 319, 327, 328}
             panel.PanelObjects(textSlot).V(0) = ""
         Next
