@@ -1,5 +1,3 @@
-Imports System.Drawing
-
 ''' <summary>
 ''' The 3D bar chart (BarChart3DFrm): the program's series step puts the bars into the form's chart
 ''' control, and the control's picture shows each bar in its group colour at its height.

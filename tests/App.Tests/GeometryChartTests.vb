@@ -1,5 +1,3 @@
-Imports System.Drawing
-
 ''' <summary>
 ''' The pie chart (procedure 89, PieChartDataBuilder): the pie of a variable's values is rendered by
 ''' PieChartDrawing.RenderPieChart, whose layout step (ChartRenderer2.LayoutPieChart) places the

@@ -1,5 +1,3 @@
-Imports System.Drawing
-
 ''' <summary>
 ''' The violin plot dialog's defaults (PanelFrm's plot button for form type ViolinPlotFrm2 opens
 ''' ViolinPlotFrm, whose load runs ViolinPlotStructure.Initialize): the histogram, dot plot and

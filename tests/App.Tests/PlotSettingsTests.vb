@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' The forest-plot dialog (ForestPlotFrm): its add buttons for extra lines and extra symbol groups
 ''' grow the plot's settings and list the new entries, numbered, in the dialog's lists.
