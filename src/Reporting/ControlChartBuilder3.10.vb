@@ -1,4 +1,3 @@
-Imports ZENDEZO
 Namespace Reporting
 Partial Friend NotInheritable Class ControlChartBuilder3
 

@@ -1,4 +1,3 @@
-Imports ZENDEZO
 Namespace Reporting
 Partial Friend NotInheritable Class FitReportWriter
 
@@ -9,7 +8,7 @@ Partial Friend NotInheritable Class FitReportWriter
     ''' sections and stores the predictions. Errors in FormError end at L3 with the message,
     ''' runtime errors at L2.
     ''' </summary>
-    Friend Sub BuildPlotReport(ByRef procId As Integer, ByRef panelObjs() As Reporting2.PanelObjType, ByRef panelForm As PanelFrm)
+    Friend Sub BuildPlotReport(ByRef procId As Integer, ByRef panelObjs() As Reporting2.PanelObjType, ByRef panelForm As ZENDEZO.PanelFrm)
         Dim vExpVal() As Object
         Dim retCode As Integer
 

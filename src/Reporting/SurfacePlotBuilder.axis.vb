@@ -1,4 +1,3 @@
-Imports ZENDEZO.Enums
 
 Namespace Reporting
     Partial Module SurfacePlotBuilder
@@ -25,14 +24,14 @@ Namespace Reporting
             Else
                 series.FillMode = Nevron.Chart.SurfaceFillMode.Zone
             End If
-            If e.ShowSurfaceLines = _YesNo.Yes Then
+            If e.ShowSurfaceLines = ZENDEZO.Enums._YesNo.Yes Then
                 series.FrameMode = Nevron.Chart.SurfaceFrameMode.Mesh
                 Dim line As LegendStructures.LineStructure = AxisHelper.GetLineFormat(e.SurfaceLine)
                 ChartBuilder.CreateStrokeStyle(line, series.FrameStrokeStyle)
             Else
                 series.FrameMode = Nevron.Chart.SurfaceFrameMode.None
             End If
-            series.ShadingMode = If(e.SmoothShading = _YesNo.Yes, Nevron.GraphicsCore.ShadingMode.Smooth, Nevron.GraphicsCore.ShadingMode.Flat)
+            series.ShadingMode = If(e.SmoothShading = ZENDEZO.Enums._YesNo.Yes, Nevron.GraphicsCore.ShadingMode.Smooth, Nevron.GraphicsCore.ShadingMode.Flat)
         End Sub
 
     End Module

@@ -1,4 +1,3 @@
-Imports Reporting
 
 Namespace ZENDEZO
 Partial Public NotInheritable Class MichaelisMenten

@@ -1,4 +1,3 @@
-Imports FarPoint.Win.Spread
 
 Namespace ZENDEZO
 Partial Public NotInheritable Class ValueLabelFrm
@@ -8,7 +7,7 @@ Partial Public NotInheritable Class ValueLabelFrm
     ''' Run after the grid is cleared: it returns to the fixed 500 rows that ConfigureSpreadSheet
     ''' gives it, since imports and column listings grow it 500 rows at a time.
     ''' </summary>
-    Private Sub FormatCodingSheet(ByVal sheet As SheetView)
+    Private Sub FormatCodingSheet(ByVal sheet As FarPoint.Win.Spread.SheetView)
         sheet.RowCount = 500
     End Sub
 

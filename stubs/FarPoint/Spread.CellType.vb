@@ -2,7 +2,6 @@
 ' served by any registry). Written from this program's callers: the cell types that format, parse and paint
 ' a cell's value, the header renderers, and the text-box editor the grid edits cells with.
 
-Imports System.Globalization
 
 Namespace FarPoint.Win.Spread.CellType
 

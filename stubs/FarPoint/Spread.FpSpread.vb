@@ -4,10 +4,6 @@
 ' handles, runs key actions and undo through its UndoManager, and prints through a PrintDocument.
 ' Written from this program's callers.
 
-Imports System.ComponentModel
-Imports System.Drawing.Printing
-Imports FarPoint.Win.Spread.Model
-Imports FarPoint.Win.Spread.UndoRedo
 
 Namespace FarPoint.Win.Spread
 

@@ -2,9 +2,6 @@
 ' not served by any registry): SheetView, the sheet that keeps its cells, rows, columns, headers, selection
 ' and active cell, and the Cell, Column and Row objects that reach into it. Written from this program's callers.
 
-Imports System.ComponentModel
-Imports System.Globalization
-Imports FarPoint.Win.Spread.Model
 
 Namespace FarPoint.Win.Spread
 

@@ -2,7 +2,6 @@
 ' served by any registry). Written from this program's callers: the undo action base class the program's
 ' own actions derive from, the undo manager that records them, and the grid's own cut, paste and edit actions.
 
-Imports FarPoint.Win.Spread.Model
 
 Namespace FarPoint.Win.Spread.UndoRedo
 

@@ -3,8 +3,6 @@
 ' settings, skins, renderers and clip captures that this program's callers name. Written from those callers.
 ' SheetView is in Spread.SheetView.vb, FpSpread in Spread.FpSpread.vb.
 
-Imports System.ComponentModel
-Imports FarPoint.Win.Spread.Model
 
 Namespace FarPoint.Win.Spread
 

@@ -4,8 +4,6 @@
 ' sets (series and their values, axes and scales, styles, legends, titles) and hands it back.
 ' NChartControl (ChartControl.vb) paints it plainly.
 
-Imports Nevron.Dom
-Imports Nevron.GraphicsCore
 
 Namespace Nevron.Chart
 

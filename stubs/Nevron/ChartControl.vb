@@ -5,9 +5,6 @@
 ' drags, and saves the same picture to an image file where the project asks. It is no renderer of
 ' the original product.
 
-Imports Nevron.Chart
-Imports Nevron.Chart.Windows
-Imports Nevron.GraphicsCore
 
 Namespace Nevron.Chart.Windows
 

@@ -2,8 +2,6 @@
 ' SimpleShape, RectangleShape, LineShape), written from how the plot dialogs use them. A shape is
 ' not a control: it keeps its bounds, colours, border and visibility, and is painted by the
 ' ShapeContainer that holds it. No code of the program handles a shape's events, so none are raised.
-Imports System.ComponentModel
-Imports System.Drawing.Drawing2D
 
 Namespace Microsoft.VisualBasic.PowerPacks
 

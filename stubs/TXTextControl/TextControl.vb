@@ -6,7 +6,6 @@
 ' loads, saves and appends RTF (and plain text). Pages are counted from the page size, margins and
 ' line height; printing draws the plain text of each page under its header.
 
-Imports System.Drawing.Printing
 
 Namespace TXTextControl
 

@@ -5,7 +5,6 @@
 ' change of variables to non-negative columns is done with MathNet.Numerics matrices; the program
 ' is then solved through its optimality conditions (ComplementaritySolver.vb).
 
-Imports LA = MathNet.Numerics.LinearAlgebra
 
 Namespace Extreme.Mathematics.Optimization
 
