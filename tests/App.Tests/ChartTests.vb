@@ -45,12 +45,7 @@ Public Class ChartTests
 
     ''' <summary>The bar chart form with the defaults of a plot that has no saved settings.</summary>
     Private Shared Function OpenBarChart(ByVal formType As ZENDEZO.Enums._FormType) As ZENDEZO.BarChart3DFrm
-        ' What the start sets before any plot: number format, default colours, fills, lines, symbols.
-        Values.NumberFormat = Globalization.CultureInfo.CurrentCulture.NumberFormat
-        GlobalSettings.DefaultMargin.Initialize(0)
-        GlobalSettings.DefaultPadding.Reset()
-        GlobalSettings.TitleAlignment.ResetLines()
-        GlobalSettings.PageDimension.FillSymbols()
+        ProcedureRun.SetPlotDefaults()
         Dim frm As ZENDEZO.BarChart3DFrm = AppHost.Forms.BarChart3DFrm
         frm.Chart.PlotType = BarChartRenderer.PlotKind.First
         ' Under the blank string store the defaults stop at the axis number formats (StrDup of an

@@ -44,16 +44,8 @@ Public Class ControlChartTests
     Private Shared Function RunIndividualsChart(ByVal column() As Double, ParamArray rules() As Integer) As String
         ' What the start sets: the data window's sheets, the message table's size, the precision
         ' exponent of the options window, the report font and the number format.
-        GlobalSettings.FirstRowIndex = 10
-        ReDim GlobalSettings.UpdateMessages(1000)
-        GlobalSettings.PlotTop = -12
-        GlobalSettings.PlotRatio = 10 ^ GlobalSettings.PlotTop
-        GlobalSettings.CurrentTextLine.Font.FontName = System.Drawing.SystemFonts.DefaultFont.Name
-        GlobalSettings.CurrentTextLine.Font.Size = 10
         Values.NumberFormat = Globalization.CultureInfo.CurrentCulture.NumberFormat
-        Dim grid As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
-        grid.WorkBooks_Init()
-        grid.Sheet.ClearRange(0, 0, grid.Sheet.RowCount, grid.Sheet.ColumnCount, True)
+        Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
         For row As Integer = 0 To column.Length - 1
             grid.Sheet.SetValue(row, 0, column(row))
         Next

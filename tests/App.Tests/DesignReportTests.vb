@@ -18,16 +18,8 @@ Public Class DesignReportTests
         ' left to cross at look 2 (share 0).
         ' What the start sets: the data window's sheets, the message table's size, the precision
         ' exponent and the report font; the data columns are empty, so no look holds data.
-        GlobalSettings.FirstRowIndex = 10
-        ReDim GlobalSettings.UpdateMessages(1000)
-        GlobalSettings.PlotTop = -12
-        GlobalSettings.PlotRatio = 10 ^ GlobalSettings.PlotTop
         GlobalSettings.BarSpacing = 1000
-        GlobalSettings.CurrentTextLine.Font.FontName = System.Drawing.SystemFonts.DefaultFont.Name
-        GlobalSettings.CurrentTextLine.Font.Size = 10
-        Dim grid As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
-        grid.WorkBooks_Init()
-        grid.Sheet.ClearRange(0, 0, grid.Sheet.RowCount, grid.Sheet.ColumnCount, True)
+        ProcedureRun.StartWithEmptySheet()
         ProcedureRun.OpenReportWindows()
 
         ' The slots its entry reads: data column 1 by stage column 2, 2 looks (54), design 1

@@ -8,12 +8,7 @@ Public Class GeometryChartTests
 
     <Fact>
     Public Sub PieChartLayoutPlacesTheDataAreaInsideTheMarginsTickMarksAndTurnedTickLabels()
-        ' What the start sets before any plot: number format, default colours, fills, lines.
-        Values.NumberFormat = Globalization.CultureInfo.CurrentCulture.NumberFormat
-        GlobalSettings.DefaultMargin.Initialize(0)
-        GlobalSettings.DefaultPadding.Reset()
-        GlobalSettings.TitleAlignment.ResetLines()
-        GlobalSettings.PageDimension.FillSymbols()
+        ProcedureRun.SetPlotDefaults()
 
         ' The pie input as PieChartDataBuilder loads it: one slice a row, values 1, 2 and 3.
         Dim pieIn As New LegendStructures.PieChartInType

@@ -16,16 +16,8 @@ Public Class GroupSequentialSimulationTests
         ' exponent and the largest count a Poisson draw searches to (options window), and the
         ' report font. The data columns named in the panel are empty, so no look holds data and
         ' the simulation runs from the start of the trial.
-        GlobalSettings.FirstRowIndex = 10
-        ReDim GlobalSettings.UpdateMessages(1000)
-        GlobalSettings.PlotTop = -12
-        GlobalSettings.PlotRatio = 10 ^ GlobalSettings.PlotTop
         GlobalSettings.BarSpacing = 1000
-        GlobalSettings.CurrentTextLine.Font.FontName = System.Drawing.SystemFonts.DefaultFont.Name
-        GlobalSettings.CurrentTextLine.Font.Size = 10
-        Dim grid As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
-        grid.WorkBooks_Init()
-        grid.Sheet.ClearRange(0, 0, grid.Sheet.RowCount, grid.Sheet.ColumnCount, True)
+        ProcedureRun.StartWithEmptySheet()
         ProcedureRun.OpenReportWindows()
 
         ' The slots its entry reads: data column 1 by stage column 2, 2 looks (54), design 1

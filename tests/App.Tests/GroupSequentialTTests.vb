@@ -26,12 +26,7 @@ Public Class GroupSequentialTTests
         ' beta (71), mean 1 against 0 (69, 74), sigma 1 (114), N 90 (116), equal spacing (6 = 0),
         ' PrratioK (10 = 0), the short report (315 = 1: the full one's final-look confidence row
         ' reads DeltaCI, which nothing fills); the text slots empty.
-        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(340)
-        For Each textSlot As Integer In {5, 7, 8, 20, 21, 58, 59, 60, 61, 316, 317, 318, 319}
-            panel.PanelObjects(textSlot).V(0) = ""
-        Next
-        panel.PanelObjects(63).V(0) = "1"
-        panel.PanelObjects(121).V(0) = "2"
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewDesignPanel()
         panel.PanelObjects(54).V(0) = 3
         panel.PanelObjects(64).V(0) = 1
         panel.PanelObjects(85).V(0) = 1

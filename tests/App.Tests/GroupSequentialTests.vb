@@ -68,7 +68,7 @@ Public Class GroupSequentialTests
         ' reads look, planned and actual fraction, planned and actual information, N1, N2, sigmas.
         ProcedureRun.StartWithEmptySheet()
         ProcedureRun.OpenReportWindows()
-        Dim panel As ZENDEZO.PanelFrm = NewDesignPanel()
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewDesignPanel()
         panel.PanelObjects(54).V(0) = 2
         panel.PanelObjects(64).V(0) = 1
         panel.PanelObjects(85).V(0) = 1
@@ -104,7 +104,7 @@ Public Class GroupSequentialTests
         ' fraction 0.5, 108.6957.
         ProcedureRun.StartWithEmptySheet()
         ProcedureRun.OpenReportWindows()
-        Dim panel As ZENDEZO.PanelFrm = NewDesignPanel()
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewDesignPanel()
         panel.PanelObjects(54).V(0) = 2
         panel.PanelObjects(64).V(0) = 1
         panel.PanelObjects(85).V(0) = 1
@@ -139,7 +139,7 @@ Public Class GroupSequentialTests
         ' 0.0118309, 0.05 in all. A one-sided copy of the looks would give 2.002014 and spend 0.10.
         ProcedureRun.StartWithEmptySheet()
         ProcedureRun.OpenReportWindows()
-        Dim panel As ZENDEZO.PanelFrm = NewDesignPanel()
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewDesignPanel()
         panel.PanelObjects(41).V(0) = 1
         panel.PanelObjects(54).V(0) = 3
         panel.PanelObjects(85).V(0) = 2
@@ -162,16 +162,5 @@ Public Class GroupSequentialTests
         Assert.Contains("-2.279428", report)
         Assert.Contains("310.01183087", report)
     End Sub
-
-    ''' <summary>A procedure panel with every slot 0, the text slots empty, data column 1 by column 2.</summary>
-    Private Function NewDesignPanel() As ZENDEZO.PanelFrm
-        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(340)
-        For Each textSlot As Integer In {5, 7, 8, 20, 21, 58, 59, 60, 61, 316, 317, 318, 319}
-            panel.PanelObjects(textSlot).V(0) = ""
-        Next
-        panel.PanelObjects(63).V(0) = "1"
-        panel.PanelObjects(121).V(0) = "2"
-        Return panel
-    End Function
 
 End Class

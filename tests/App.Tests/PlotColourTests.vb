@@ -8,12 +8,7 @@ Public Class PlotColourTests
 
     <Fact>
     Public Sub ViolinPlotDefaultsColourTheGroupsFromThePaletteCodes()
-        ' What the start sets before any plot: number format, default colours, fills, lines.
-        Values.NumberFormat = Globalization.CultureInfo.CurrentCulture.NumberFormat
-        GlobalSettings.DefaultMargin.Initialize(0)
-        GlobalSettings.DefaultPadding.Reset()
-        GlobalSettings.TitleAlignment.ResetLines()
-        GlobalSettings.PageDimension.FillSymbols()
+        ProcedureRun.SetPlotDefaults()
 
         ' The form's load step, as ViolinPlotFrm runs it for raw data. Under the blank string
         ' store the defaults stop at the axes' number format (StrDup of an empty store string),

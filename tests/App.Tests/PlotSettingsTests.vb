@@ -8,12 +8,7 @@ Public Class PlotSettingsTests
     Public Sub ForestPlotAddButtonsListTheLinesAndSymbolGroupsNumbered()
         Dim frm As ZENDEZO.ForestPlotFrm = AppHost.Forms.GetForestPlotForm()
         Try
-            ' What the start sets before any plot: number format, default colours, fills, lines, symbols.
-            Values.NumberFormat = Globalization.CultureInfo.CurrentCulture.NumberFormat
-            GlobalSettings.DefaultMargin.Initialize(0)
-            GlobalSettings.DefaultPadding.Reset()
-            GlobalSettings.TitleAlignment.ResetLines()
-            GlobalSettings.PageDimension.FillSymbols()
+            ProcedureRun.SetPlotDefaults()
             ' What Load sets for a blank plot (PlotStructure.Initialize). Under the blank string
             ' store Initialize stops at the bar defaults' number format (StrDup of an empty store
             ' string), after the axes; the line, legend and extra-symbol defaults it sets after

@@ -1,6 +1,7 @@
 ''' <summary>
-''' The set-up the procedure tests share: what the start sets, with an empty data window, the
-''' report windows a run writes to, and a procedure window's panel with every slot 0.
+''' The set-up the procedure and plot tests share: what the start sets, with an empty data window,
+''' the report windows a run writes to, a procedure window's panel with every slot 0 (and a
+''' group-sequential design's), and the plot defaults the start sets.
 ''' </summary>
 Friend Module ProcedureRun
 
@@ -44,5 +45,31 @@ Friend Module ProcedureRun
         Next
         Return panel
     End Function
+
+    ''' <summary>
+    ''' A group-sequential design's panel: every slot 0 to 340 holding 0, the text slots empty, data
+    ''' column 1 by stage column 2.
+    ''' </summary>
+    Friend Function NewDesignPanel() As ZENDEZO.PanelFrm
+        Dim panel As ZENDEZO.PanelFrm = NewPanel(340)
+        For Each textSlot As Integer In {5, 7, 8, 20, 21, 58, 59, 60, 61, 316, 317, 318, 319}
+            panel.PanelObjects(textSlot).V(0) = ""
+        Next
+        panel.PanelObjects(63).V(0) = "1"
+        panel.PanelObjects(121).V(0) = "2"
+        Return panel
+    End Function
+
+    ''' <summary>
+    ''' What the start sets before any plot: the number format, the default colours, fills and lines,
+    ''' and the symbols.
+    ''' </summary>
+    Friend Sub SetPlotDefaults()
+        Values.NumberFormat = Globalization.CultureInfo.CurrentCulture.NumberFormat
+        GlobalSettings.DefaultMargin.Initialize(0)
+        GlobalSettings.DefaultPadding.Reset()
+        GlobalSettings.TitleAlignment.ResetLines()
+        GlobalSettings.PageDimension.FillSymbols()
+    End Sub
 
 End Module
