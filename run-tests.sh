@@ -22,11 +22,20 @@ runner="$packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 export MONO_IOMAP=all
 log=$(mktemp)
 status=0
+# The tests run with a settings folder of their own that starts empty on every run (a fresh HOME, no
+# XDG_CONFIG_HOME), so no run sees the settings that another run or the user left.
+testhome=$(mktemp -d)
 # The tests create the program's forms, which share one window system: they run one at a time.
-xvfb-run -a mono "$runner" tests/App.Tests/bin/Debug/net48/App.Tests.dll -parallel none 2>&1 | tee "$log" || status=$?
+# A test that ends on the program's error path waits on a modal message box; the run is stopped after
+# 600 s and the test that was running counts as failed.
+HOME="$testhome" XDG_CONFIG_HOME= timeout 600 xvfb-run -a mono "$runner" tests/App.Tests/bin/Debug/net48/App.Tests.dll \
+  -parallel none -verbose 2>&1 | tee "$log" || status=$?
+rm -rf "$testhome"
 summary=$(grep -E 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+' "$log" | tail -1 || true)
 if [ -z "$summary" ]; then
-  echo "0 passed, 1 failed"
+  finished=$(grep -c '\[FINISHED\]' "$log" || true)
+  failed=$(grep -c '\[FAIL\]' "$log" || true)
+  echo "$((finished - failed)) passed, $((failed + 1)) failed"
   exit 1
 fi
 n() { echo "$summary" | sed -E "s/.*$1: ([0-9]+).*/\1/"; }

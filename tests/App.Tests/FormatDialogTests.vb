@@ -73,9 +73,14 @@ Public Class FormatDialogTests
         Assert.Equal(100.0F, groups.Group(0).PcntSize)
     End Sub
 
-    ''' <summary>The start's settings of symbols, colours and fills (RunStartup, behind LoadSpreadSkins).</summary>
+    ''' <summary>
+    ''' The start's settings of symbols, colours and fills (RunStartup, behind LoadSpreadSkins), with
+    ''' no saved settings: the alternate symbols get their defaults as ChartDimension.SetDefaults
+    ''' gives them on a first run (AssignShapes), without its read of the settings file.
+    ''' </summary>
     Private Shared Sub StartSymbolTables()
-        GlobalSettings.ChartDimension.SetDefaults()
+        ProcedureRun.SetPlotDefaults()
+        GlobalSettings.ChartDimension.AssignShapes()
         NumberParser2.SetDefaultStyles()
         PlotRenderer3.BuildSymbolTables()
         GlobalSettings.DefaultGraphicsStyle.Initialize()
