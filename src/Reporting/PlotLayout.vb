@@ -59,9 +59,9 @@ Partial Module PlotLayout
 
 		'Add Output;
 		ThisForm = Outbox
-		OutMsg = ThisForm.TextOutputBox
+		OutMsg = ThisForm.RichTextBox_Notes
 		StyleMapper.AppendLine(OutMsg, SPL.OutMsg)
-		ThisForm.TextOutputBox = OutMsg
+		ThisForm.RichTextBox_Notes = OutMsg
 
 		Dim FnPart1, FnPart2 As String
 		Dim PlotForm As ZENDEZO.BAPlotFrm

@@ -31,9 +31,9 @@ Partial Module PlotRenderer3
 
     Public Sub ShowScatterPlotDialog(ByRef parms As LegendStructures.SpInParmsType, ByRef xyData() As LegendStructures.PlotArrayType, ByRef fileCount As Integer, ByRef metaFiles() As String, ByRef inString As String, ByRef outputForm As Object)
         With outputForm
-            Dim rtb As RichTextBox = CType(.RichTextBox(), RichTextBox)
+            Dim rtb As RichTextBox = CType(.RichTextBox_Notes, RichTextBox)
             StyleMapper.AppendLine(rtb, parms.OutMsg)
-            .RichTextBox = rtb
+            .RichTextBox_Notes = rtb
         End With
 
         ' The message is always appended, but a file is counted and drawn only when there are
@@ -69,9 +69,9 @@ Partial Module PlotRenderer3
 
     Public Sub ShowScatterPlotErrorDialog(ByRef parms As LegendStructures.SpInParmsType, ByRef xyData() As LegendStructures.PlotArrayType, ByRef fileCount As Integer, ByRef metaFiles() As String, ByRef inString As String, ByRef outputForm As Object)
         With outputForm
-            Dim rtb As RichTextBox = CType(.RichTextBox(), RichTextBox)
+            Dim rtb As RichTextBox = CType(.RichTextBox_Notes, RichTextBox)
             StyleMapper.AppendLine(rtb, parms.OutMsg)
-            .RichTextBox = rtb
+            .RichTextBox_Notes = rtb
         End With
 
         If parms.NumRows > 0 Then

@@ -9,9 +9,9 @@ Partial Module PlotTypes
 	Public Sub ShowPlotDialog(ByRef d As LegendStructures.SpInParmsType, ByRef e() As LegendStructures.PlotArrayType,  ByRef g As Integer, ByRef i() As String,  ByRef j As String,  ByRef m As Object)
 
 		Dim n As Object = m
-		Dim o As System.Windows.Forms.RichTextBox = n.RichTextBoxResults
+		Dim o As System.Windows.Forms.RichTextBox = n.RichTextBox_Notes
 		StyleMapper.AppendLine(o, d.OutMsg)
-		n.RichTextBoxResults = o
+		n.RichTextBox_Notes = o
 
 		'"'Add name of plot to plot list
 		If d.NumRows > 0 Then
