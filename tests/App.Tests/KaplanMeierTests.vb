@@ -1,0 +1,64 @@
+''' <summary>
+''' The Kaplan-Meier procedure (procedure 150, ClusterReportWriter): times and censor codes typed
+''' into the data window, the procedure window's panel pointing at them, and the report window
+''' listing the product-limit survival and its standard error at each failure time.
+''' </summary>
+Public Class KaplanMeierTests
+
+    <Fact>
+    Public Sub KaplanMeierListsProductLimitSurvivalAtEachFailureTime()
+        ' Times 1 to 5, time 3 censored. At each failure time S = S(before) * (n - d) / n, and the
+        ' Greenwood standard error is S * Sqrt(Sum d / (n (n - d))):
+        ' time 1, 5 at risk: S = 4/5 = 0.8, sum 1/20 = 0.05, SE = 0.8 * 0.2236068 = 0.1788854;
+        ' time 2, 4 at risk: S = 0.8 * 3/4 = 0.6, sum 0.05 + 1/12 = 0.1333333, SE = 0.6 * 0.3651484 = 0.2190890;
+        ' time 3 is censored: 3 at risk, no survival value, 2 failures so far;
+        ' time 4, 2 at risk: S = 0.6 * 1/2 = 0.3, sum 0.1333333 + 1/2 = 0.6333333, SE = 0.3 * 0.7958224 = 0.2387467;
+        ' time 5, 1 at risk: S = 0 and no standard error, 4 failures.
+        Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
+        Dim censor() As Integer = {1, 1, 0, 1, 1}
+        For row As Integer = 0 To 4
+            grid.Sheet.SetValue(row, 0, CDbl(row + 1))
+            grid.Sheet.SetValue(row, 1, CDbl(censor(row)))
+        Next
+        ProcedureRun.OpenReportWindows()
+
+        ' The slots procedure 150's panel (ControlLayoutBuilder2, screen 150) fills and its entry
+        ' reads: time column 1, censor column 2 with failure code 1 and censor code 0, no entry
+        ' time, group or frequency column, 95% limits, and the survival table's check box (slot 60).
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(221)
+        panel.PanelObjects(1).V(0) = "1"
+        panel.PanelObjects(2).V(0) = ""
+        panel.PanelObjects(3).V(0) = "2"
+        panel.PanelObjects(4).V(0) = "1"
+        panel.PanelObjects(5).V(0) = "0"
+        panel.PanelObjects(7).V(0) = ""
+        panel.PanelObjects(8).V(0) = ""
+        panel.PanelObjects(84).V(0) = "0.05"
+        panel.PanelObjects(60).V(0) = 1
+
+        ' The table is listed only for a group with no more rows than the options window's row
+        ' limit (OptionsFrm); the start reads that limit with a default kept in the blank string
+        ' store, which leaves it 0, so the limit is set here as a user sets it in that window.
+        Dim rowLimit As Integer = GlobalSettings.DefaultRowHeight
+        GlobalSettings.DefaultRowHeight = 100
+        Try
+            Dim procId As Integer = 150
+            Dim newProc As New ClusterReportWriter
+            newProc.LoadAnalysis(procId, panel.PanelObjects, panel)
+        Finally
+            GlobalSettings.DefaultRowHeight = rowLimit
+        End Try
+        GlobalSettings.IsProbabilityCalculated = False
+
+        ' The cells of a row stand side by side, as their separators are blank too: time, survival,
+        ' standard error, lower and upper limits (the standard error and limits are blank where
+        ' survival is 0), then at risk, failures and cumulative failures.
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("10.80.1788854", report)
+        Assert.Contains("20.60.2190890", report)
+        Assert.Contains("3312", report)
+        Assert.Contains("40.30.2387467", report)
+        Assert.Contains("50114", report)
+    End Sub
+
+End Class
