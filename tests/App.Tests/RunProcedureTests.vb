@@ -1,0 +1,60 @@
+''' <summary>
+''' The procedure window's Run (PanelFrm.RunProcedure): the licence check, the guide and menu
+''' reset, the output setup, the dispatch by procedure id, the outcome branches and the cleanup
+''' that hands the window back to the user.
+''' </summary>
+Public Class RunProcedureTests
+
+    <Fact>
+    Public Sub RunDispatchesTheTwoSampleTTestAndGivesTheWindowBack()
+        ' Group 1 holds 4 to 8 and group 2 holds 1 to 5: N 5, means 6 and 3, standard deviations
+        ' 1.5811, t 3 on 8 df and the probability 0.0085 (worked out in ProcedureTests).
+        Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
+        For row As Integer = 0 To 4
+            grid.Sheet.SetValue(row, 0, CDbl(row + 4))
+            grid.Sheet.SetValue(row, 1, 1.0)
+            grid.Sheet.SetValue(row + 5, 0, CDbl(row + 1))
+            grid.Sheet.SetValue(row + 5, 1, 2.0)
+        Next
+        ProcedureRun.OpenReportWindows()
+        ' The plain trial state, a fresh licence record's own, is one the licence check lets run.
+        GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Trial
+
+        ' Procedure 414's panel as ProcedureTests fills it: response column 1 grouped by column 2,
+        ' 95% limits, alpha 0.05, the statistics and t-test sections.
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(156)
+        panel.ProcIdNum = 414
+        panel.PanelObjects(122).V(0) = ZENDEZO.Enums._InputType.RespColGrpCol
+        panel.PanelObjects(63).V(0) = "1"
+        panel.PanelObjects(126).V(0) = "2"
+        panel.PanelObjects(127).V(0) = 1
+        panel.PanelObjects(129).V(0) = 1
+        panel.PanelObjects(142).V(0) = "95"
+        panel.PanelObjects(70).V(0) = "0.05"
+        panel.PanelObjects(149).V(0) = "0.05"
+
+        panel.RunProcedure()
+
+        ' The cells of a row stand side by side (their separators are blank): group, N, mean,
+        ' standard deviation; then difference, standard error, t, df and the probability.
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("1561.5811", report)
+        Assert.Contains("2531.5811", report)
+        Assert.Contains("31380.0085", report)
+        ' The success branch shows the report window (its Load stops at a menu name kept in the
+        ' blank string store, HelpMenuHandlers.AttachMenuHandlers).
+        Assert.True(GlobalSettings.LastOutputForm.Visible)
+        GlobalSettings.LastOutputForm.Hide()
+        ' The window is handed back: no run marked as going, the gate re-armed, the menus and the
+        ' run button enabled and the stop button disabled.
+        Assert.False(panel.StopFlag)
+        Assert.Equal(0, GlobalSettings.UpdateVersionMajor)
+        For Each menu As System.Windows.Forms.ToolStripItem In panel.MenuStrip1.Items
+            Assert.True(menu.Enabled, menu.Name)
+        Next
+        Assert.True(panel.MenuItem20.Enabled)
+        Assert.True(panel.GetGreenButton().Enabled)
+        Assert.False(panel.GetRedButton().Enabled)
+    End Sub
+
+End Class
