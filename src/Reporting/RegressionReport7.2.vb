@@ -27,7 +27,7 @@ Namespace Reporting
             RegressionReport3.AllocateResultArrays(_linReg)
             RegressionReport3.AllocateResultArrays(_linRegBackup)
 
-            ReDim _currentRow.Totals(1)
+            ReDim _currentRow.IntervalValues(1)
             ReDim _sectionLists(1)
             ReDim _factorNames(5)
             ReDim _lineLabels(4)

@@ -77,27 +77,27 @@ Namespace Reporting
 
                 currentRow = _linReg.RowUsed(_rowIndex)
 
-                RegressionReport3.ReadRegressionInputs(currentRow, _linReg.VariableCount, _linReg.ValueDescriptors, _dataCells, _linReg.XVariableIndex, _linReg.YVariableIndex, _linReg.FVariableIndex, _linReg.Wv, _currentRow.XValue, _currentRow.YValue, _currentRow.Frequency, _currentRow.Weight, _yValues)
+                RegressionReport3.ReadRegressionInputs(currentRow, _linReg.VariableCount, _linReg.ValueDescriptors, _dataCells, _linReg.XVariableIndex, _linReg.YVariableIndex, _linReg.FVariableIndex, _linReg.Wv, _currentRow.IntervalScale, _currentRow.IntervalSpread, _currentRow.IntervalStdError, _currentRow.IntervalRatio, _yValues)
 
                 RegressionReport3.ComputeInfluenceDiagnostics(_linReg, _currentRow)
 
                 'Missing values, check for w=0, update info, fill plot
                 'variables, and add row information.
 
-                If _currentRow.Residual <> -1.7E+308 And _currentRow.Frequency >= 1 And _currentRow.Weight > 0 Then
+                If _currentRow.IntervalMean <> -1.7E+308 And _currentRow.IntervalStdError >= 1 And _currentRow.IntervalRatio > 0 Then
 
 
-                    For Index = 1 To CInt(_currentRow.Frequency)
+                    For Index = 1 To CInt(_currentRow.IntervalStdError)
 
                         _currentRowNumber = _currentRowNumber + 1
 
-                        _standardErrors(_currentRowNumber) = _currentRow.Residual
+                        _standardErrors(_currentRowNumber) = _currentRow.IntervalMean
 
-                        _xValues(_currentRowNumber) = _currentRow.XValue
+                        _xValues(_currentRowNumber) = _currentRow.IntervalScale
 
-                        ResponseMatrix(_currentRowNumber) = _currentRow.YValue
+                        ResponseMatrix(_currentRowNumber) = _currentRow.IntervalSpread
 
-                        ItemVariances(_currentRowNumber) = _currentRow.Weight
+                        ItemVariances(_currentRowNumber) = _currentRow.IntervalRatio
 
                         ' Each residual is multiplied with the residuals up to 24 places earlier.
                         ' Index 0 builds the sum of squares.
@@ -122,43 +122,43 @@ Namespace Reporting
 
                         With _plotPoints(plotIndex)
 
-                            .Resid = _currentRow.Residual
+                            .Resid = _currentRow.IntervalMean
 
-                            .RStudent = _currentRow.RStudent
+                            .RStudent = _currentRow.IntervalCount
 
                         End With
 
                     End If
                 End If
 
-                _pendingValue = _currentRow.Hat
+                _pendingValue = _currentRow.IntervalLevel
 
-                _cacheObject = _currentRow.Predicted
+                _cacheObject = _currentRow.CenterStdError
 
-                If _currentRow.Hat > GlobalSettings.ChartScale And _currentRow.Hat < 1 And _currentRow.Frequency > 0 And _currentRow.Residual <> -1.7E+308 Then
+                If _currentRow.IntervalLevel > GlobalSettings.ChartScale And _currentRow.IntervalLevel < 1 And _currentRow.IntervalStdError > 0 And _currentRow.IntervalMean <> -1.7E+308 Then
 
                     ' This is the deleted residual. It needs Hat below 1 to avoid dividing by
                     ' zero. For Residual 2 and Hat 0.5 it is 4, and Press gains Frequency * 16.
-                    _ridgeValue = _currentRow.Residual / (1 - _currentRow.Hat)
+                    _ridgeValue = _currentRow.IntervalMean / (1 - _currentRow.IntervalLevel)
 
-                    _linReg.PressAbs = _linReg.PressAbs + _currentRow.Frequency * System.Math.Abs(_ridgeValue)
+                    _linReg.PressAbs = _linReg.PressAbs + _currentRow.IntervalStdError * System.Math.Abs(_ridgeValue)
 
-                    _linReg.ResidAbs = _linReg.ResidAbs + _currentRow.Frequency * System.Math.Abs(_currentRow.Residual)
+                    _linReg.ResidAbs = _linReg.ResidAbs + _currentRow.IntervalStdError * System.Math.Abs(_currentRow.IntervalMean)
 
-                    _linReg.Press = _linReg.Press + _currentRow.Frequency * _ridgeValue * _ridgeValue
+                    _linReg.Press = _linReg.Press + _currentRow.IntervalStdError * _ridgeValue * _ridgeValue
 
-                    _marginValue = _marginValue + _currentRow.Frequency * _currentRow.Residual * _currentRow.Residual
+                    _marginValue = _marginValue + _currentRow.IntervalStdError * _currentRow.IntervalMean * _currentRow.IntervalMean
 
                     ' _tStatistic starts at the missing marker, so the first qualifying row adds
                     ' no difference term. Later rows add the squared change from the previous
                     ' residual, which is the Durbin-Watson numerator.
                     If _tStatistic <> -1.7E+308 Then
 
-                        _partialSum = _partialSum + (_currentRow.Residual - _tStatistic) * (_currentRow.Residual - _tStatistic)
+                        _partialSum = _partialSum + (_currentRow.IntervalMean - _tStatistic) * (_currentRow.IntervalMean - _tStatistic)
 
                     End If
 
-                    _tStatistic = _currentRow.Residual
+                    _tStatistic = _currentRow.IntervalMean
 
                 End If
 
@@ -174,7 +174,7 @@ Namespace Reporting
                             Select Case Index
 
                                 Case 1
-                                    ProcDataHelpers.StoreDouble(_currentRow.Predicted, _linReg.RowUsed(_rowIndex), Index, 0)
+                                    ProcDataHelpers.StoreDouble(_currentRow.CenterStdError, _linReg.RowUsed(_rowIndex), Index, 0)
 
                                 Case 2
                                     ProcDataHelpers.StoreDouble(_currentRow.MeanLimits.StdError, _linReg.RowUsed(_rowIndex), Index, 0)
@@ -210,13 +210,13 @@ Namespace Reporting
                                     ProcDataHelpers.StoreDouble(_currentRow.IndividualBand.Upper, _linReg.RowUsed(_rowIndex), Index, 0)
 
                                 Case 13
-                                    ProcDataHelpers.StoreDouble(_currentRow.Residual, _linReg.RowUsed(_rowIndex), Index, 0)
+                                    ProcDataHelpers.StoreDouble(_currentRow.IntervalMean, _linReg.RowUsed(_rowIndex), Index, 0)
 
                                 Case 14
-                                    ProcDataHelpers.StoreDouble(_currentRow.RStudent, _linReg.RowUsed(_rowIndex), Index, 0)
+                                    ProcDataHelpers.StoreDouble(_currentRow.IntervalCount, _linReg.RowUsed(_rowIndex), Index, 0)
 
                                 Case 15
-                                    ProcDataHelpers.StoreDouble(_currentRow.Hat, _linReg.RowUsed(_rowIndex), Index, 0)
+                                    ProcDataHelpers.StoreDouble(_currentRow.IntervalLevel, _linReg.RowUsed(_rowIndex), Index, 0)
 
                                 Case 16
                                     ProcDataHelpers.StoreDouble(_currentRow.CooksD, _linReg.RowUsed(_rowIndex), Index, 0)
@@ -286,12 +286,12 @@ Namespace Reporting
 
                     currentRow = _linReg.RowUsed(_rowIndex)
 
-                    RegressionReport3.ReadRegressionInputs(currentRow, _linReg.VariableCount, _linReg.ValueDescriptors, _dataCells, _linReg.XVariableIndex, _linReg.YVariableIndex, _linReg.FVariableIndex, _linReg.Wv, _currentRow.XValue, _currentRow.YValue, _currentRow.Frequency, _currentRow.Weight, _yValues)
+                    RegressionReport3.ReadRegressionInputs(currentRow, _linReg.VariableCount, _linReg.ValueDescriptors, _dataCells, _linReg.XVariableIndex, _linReg.YVariableIndex, _linReg.FVariableIndex, _linReg.Wv, _currentRow.IntervalScale, _currentRow.IntervalSpread, _currentRow.IntervalStdError, _currentRow.IntervalRatio, _yValues)
 
                     ' Rows with a missing x get no loess value.
-                    If _currentRow.XValue <> -1.7E+308 Then
+                    If _currentRow.IntervalScale <> -1.7E+308 Then
 
-                        _linReg.Loess.X = _currentRow.XValue
+                        _linReg.Loess.X = _currentRow.IntervalScale
 
                         ProcDataHelpers.StoreDouble(CurveFitting.ComputeLoessValue(_linReg.Loess, _xValues, ResponseMatrix), _linReg.RowUsed(_rowIndex), 24, 0)
 
@@ -360,9 +360,9 @@ Namespace Reporting
             ' positive or AX(4) is near zero.
             If _linReg.Press > 0 Then
 
-                If _linReg.AX(4) > GlobalSettings.ChartScale Then
+                If _linReg.AdjustedX(4) > GlobalSettings.ChartScale Then
 
-                    _linReg.PressR2 = 1 - _linReg.Press / _linReg.AX(4)
+                    _linReg.PressR2 = 1 - _linReg.Press / _linReg.AdjustedX(4)
 
                 Else
                     _linReg.PressR2 = -1.7E+308

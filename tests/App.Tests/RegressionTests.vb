@@ -3,7 +3,9 @@
 ''' each subject's period 1 and period 2 responses and sequence typed into the data window, and
 ''' the report window's first table showing the treatment difference of the two sequences' half
 ''' period differences with its pooled standard deviation, standard error, t and confidence limits,
-''' a stratum mean with its standard error, and the test table's probability.
+''' a stratum mean with its standard error, and the test table's probability. The simple linear
+''' regression (procedure 153, RegressionReport7): its fit, and the residual statistics built from
+''' each row's diagnostics.
 ''' </summary>
 Public Class RegressionTests
 
@@ -85,6 +87,70 @@ Public Class RegressionTests
         Assert.Equal(1.0, result.Value06, 10)
         Assert.Equal(2.0, result.Value07, 10)
         Assert.Equal(2.0, result.Value08, 10)
+    End Sub
+
+    <Fact>
+    Public Sub SimpleLinearRegressionReportsFitAndResidualStatistics()
+        ' Y 2, 4, 5, 4, 5 on X 1 to 5: means 3 and 4, Sxx 10, Sxy 6, Syy 6, so the slope is
+        ' 6 / 10 = 0.6 and the intercept 4 - 0.6 * 3 = 2.2; R^2 = 0.6 * 6 / 6 = 0.6. The fitted
+        ' values 2.8, 3.4, 4.0, 4.6, 5.2 leave residuals -0.8, 0.6, 1.0, -0.6, -0.2, whose squares
+        ' sum to 2.4, so MSE = 2.4 / 3 = 0.8 (root 0.89442719), SE(slope) = Sqrt(0.8 / 10) =
+        ' 0.28284271 and SE(intercept) = Sqrt(0.8 * (1/5 + 9/10)) = 0.93808315. The 95% t
+        ' quantile on 3 df is 3.18244631, so the slope's limits are 0.6 -/+ 0.90013175 =
+        ' -0.30013175 and 1.50013175. The leverages 1/5 + (x - 3)^2 / 10 are 0.6, 0.3, 0.2, 0.3,
+        ' 0.6, so the PRESS residuals e / (1 - h) are -2, 0.85714286, 1.25, -0.85714286, -0.5:
+        ' PRESS = 4 + 0.73469388 + 1.5625 + 0.73469388 + 0.25 = 7.28188776, their absolute sum
+        ' 5.46428571 beside the residuals' 3.2, and PRESS R^2 = 1 - 7.28188776 / 6 = -0.21364796.
+        ' Durbin-Watson: successive differences 1.4, 0.4, -1.6, 0.4 square to 4.84, and
+        ' 4.84 / 2.4 = 2.01666667.
+        Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
+        Dim ys() As Double = {2, 4, 5, 4, 5}
+        For row As Integer = 0 To 4
+            grid.Sheet.SetValue(row, 0, CDbl(row + 1))
+            grid.Sheet.SetValue(row, 1, ys(row))
+        Next
+        ProcedureRun.OpenReportWindows()
+        ' The row limit of the Durbin-Watson test, 500 as the start reads it by default.
+        GlobalSettings.MaximumRowHeight = 500
+
+        ' The slots procedure 153 reads (no layout builder holds its panel): response column 2 on
+        ' X column 1 with no frequency or weight column, alpha 0.05 for the limits and for the
+        ' tests, no X values to predict at, and the summary (16), coefficient (21), serial
+        ' correlation (25) and PRESS (26) sections; no plots, the first entry of each number
+        ' format list; the output storage slots reach 167.
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(170)
+        panel.PanelObjects(1).V(0) = "2"
+        panel.PanelObjects(2).V(0) = "1"
+        panel.PanelObjects(3).V(0) = ""
+        panel.PanelObjects(4).V(0) = ""
+        panel.PanelObjects(8).V(0) = "0.05"
+        panel.PanelObjects(9).V(0) = "0.05"
+        panel.PanelObjects(91).V(0) = ""
+        panel.PanelObjects(16).V(0) = 1
+        panel.PanelObjects(21).V(0) = 1
+        panel.PanelObjects(25).V(0) = 1
+        panel.PanelObjects(26).V(0) = 1
+
+        Dim procId As Integer = 153
+        Dim newProc As New RegressionReport7
+        newProc.BuildResidualPlots(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        ' The cells of a row stand side by side, unrounded: intercept and slope, their lower and
+        ' upper limits and standard errors; R^2 and the root MSE (the first commit's own labels);
+        ' the Durbin-Watson statistic; PRESS beside the residual sum of squares, the absolute
+        ' sums, PRESS R^2 beside R^2.
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("2.20.6000000000000", report)
+        Assert.Contains("-0.300131745291", report)
+        Assert.Contains("1.500131745291", report)
+        Assert.Contains("0.9380831519646820.2828427124746", report)
+        Assert.Contains("R-Squared: 0.6000000000000", report)
+        Assert.Contains("Root Mean Square Error:0.894427190999", report)
+        Assert.Contains("2.016666666666", report)
+        Assert.Contains("7.2818877551020", report)
+        Assert.Contains("5.464285714285723.2", report)
+        Assert.Contains("-0.2136479591836", report)
     End Sub
 
 End Class
