@@ -33,7 +33,16 @@ Public Class RunProcedureTests
         panel.PanelObjects(70).V(0) = "0.05"
         panel.PanelObjects(149).V(0) = "0.05"
 
-        panel.RunProcedure()
+        ' The report window's Load stops at HelpMenuHandlers.AttachMenuHandlers (a menu name kept in
+        ' the blank string store); Mono then closes every form unless the application handles the
+        ' fault, as .NET lets the user go on.
+        Dim keepFault As Threading.ThreadExceptionEventHandler = Sub(sender, e) Return
+        AddHandler System.Windows.Forms.Application.ThreadException, keepFault
+        Try
+            panel.RunProcedure()
+        Finally
+            RemoveHandler System.Windows.Forms.Application.ThreadException, keepFault
+        End Try
 
         ' The cells of a row stand side by side (their separators are blank): group, N, mean,
         ' standard deviation; then difference, standard error, t, df and the probability.
