@@ -351,7 +351,7 @@ Partial Module AppEnums
 
         ''' <summary>Clears the filter and the flags. Returns True.</summary>
         Public Function ResetState() As Boolean
-            Filter.Initialize()
+            Filter.Initialize() : ReDim ParseStates(0) : ReDim Layouts(0)
             FilterDefined = False : FilterActive = False : FilterON = False : FilterChanged = False
             UseSavedFilter = False : FreezeSubsetON = False : CaseIdActive = False : PickAndChoose = False
             ImportCancelled = False : ImportedDataRefresh = False : RefreshNeeded = False

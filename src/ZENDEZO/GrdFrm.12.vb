@@ -255,7 +255,7 @@ Partial Public NotInheritable Class GrdFrm
     Private Sub OnEnterCell3(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EnterCellEventArgs)
         Call UpdateStatusForSelection()
     End Sub
-    Private Sub OnFormStateLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnFormStateLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PreviewSpread.EditModeOff
         _analysisSession = AppEnums.AnalysisSession.None
         _activeViewKind = AppEnums.ActiveTarget.Normal
         Call UpdateStatusForSelection()

@@ -120,7 +120,7 @@ Partial Public NotInheritable Class GrdFrm
 
     End Sub
 
-    Private Sub OnFormInitialize(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnFormInitialize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Spread.EditModeOff
         _analysisSession = AppEnums.AnalysisSession.Warning
         _activeViewKind = AppEnums.ActiveTarget.Pressed
         UpdateStatusForSelection()
