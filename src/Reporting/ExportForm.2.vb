@@ -111,7 +111,7 @@ Partial Friend NotInheritable Class ExportForm
 		End If
 	End Sub
 
-	Private Sub OkCancelClick(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub OkCancelClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrimaryButton.Click, SecondaryButton.Click
 		Select Case DirectCast(sender, System.Windows.Forms.Button).Name
 			Case PrimaryButton.Name
 				' PrimaryButton closes the dialog with Cancel and SecondaryButton with OK.

@@ -153,6 +153,15 @@ Partial Friend NotInheritable Class ImportForm
 
     End Sub
 
+    ''' <summary>
+    ''' The dialog's accept button: imports the file into the data window as LoadFileInfo does for a
+    ''' quiet open, and returns OK to OpenDataFile unless the import reported an error.
+    ''' </summary>
+    Private Sub OnImportClick(ByVal sender As Object, ByVal e As EventArgs) Handles ResetButton.Click
+        LoadFileInfo()
+        If Not HasError Then DialogResult = System.Windows.Forms.DialogResult.OK
+    End Sub
+
     Private Sub OnInvalidatePreview(ByVal sender As Object, ByVal e As System.EventArgs)
         ' <Summary>
         ' Description:  Refreshes the form when a separator is clicked in the 

@@ -21,13 +21,14 @@ Module PathHelper
         binary_read
         binary_write
         output_wo_id
-        Read_Only
         OpenForRead
         OpenForWrite
         CreateNew
         OpenExisting
         SSFSE_INPUT
         SSFSE_READONLY
+        ''' <summary>A text file read line by line, as Input: the import dialog's readers open it under this name.</summary>
+        Read_Only = Input
     End Enum
 
     ''' <summary>True when fileName names a file that exists (nonzero for the callers' tests).</summary>

@@ -67,7 +67,7 @@ Partial Public NotInheritable Class SpreadPageSetupFrm
         ProcDataHelpers.PrintActiveSheet(printInfo, True)
     End Sub
 
-    Private Sub OK_Button_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OK_Button_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SaveButton.Click
         ' This is the only place _printInfo is written; Cancel and both previews leave it as it
         ' was.
         ApplyPrintSettings(_printInfo)
@@ -75,7 +75,7 @@ Partial Public NotInheritable Class SpreadPageSetupFrm
         Me.Close()
     End Sub
 
-    Private Sub Cancel_Button_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Cancel_Button_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CancelButton2.Click
         Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub

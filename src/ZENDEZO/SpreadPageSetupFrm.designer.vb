@@ -265,7 +265,7 @@ Partial Class SpreadPageSetupFrm
         Me.RadioButton2.Size = New System.Drawing.Size(71, 20)
         Me.RadioButton2.TabIndex = 2
         Me.RadioButton2.TabStop = True
-        Me.RadioButton2.Text = "Landscape"
+        Me.RadioButton2.Text = "Portrait"
         Me.RadioButton2.UseVisualStyleBackColor = True
         '
         'PreviewPicture
@@ -285,7 +285,7 @@ Partial Class SpreadPageSetupFrm
         Me.RadioButton1.Name = "rbPortrait"
         Me.RadioButton1.Size = New System.Drawing.Size(89, 20)
         Me.RadioButton1.TabIndex = 3
-        Me.RadioButton1.Text = "Portrait"
+        Me.RadioButton1.Text = "Landscape"
         Me.RadioButton1.UseVisualStyleBackColor = True
         '
         'Heading1
@@ -458,7 +458,7 @@ Partial Class SpreadPageSetupFrm
         Me.RadioButton4.Size = New System.Drawing.Size(80, 20)
         Me.RadioButton4.TabIndex = 11
         Me.RadioButton4.TabStop = True
-        Me.RadioButton4.Text = "Fit to Page"
+        Me.RadioButton4.Text = "100%"
         Me.RadioButton4.UseVisualStyleBackColor = True
         '
         'RadioButton3
@@ -469,7 +469,7 @@ Partial Class SpreadPageSetupFrm
         Me.RadioButton3.Name = "rb100Scale"
         Me.RadioButton3.Size = New System.Drawing.Size(63, 20)
         Me.RadioButton3.TabIndex = 12
-        Me.RadioButton3.Text = "100%"
+        Me.RadioButton3.Text = "Fit to Page"
         Me.RadioButton3.UseVisualStyleBackColor = True
         '
         'Heading7

@@ -4,7 +4,6 @@ Partial Class SpreadUnStackDataFrm
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.CloseButton2 = New RenlevoControls.ButtonNC()
         Me.PrimaryButton = New RenlevoControls.ButtonNC()
         Me.SecondaryButton = New RenlevoControls.ButtonNC()
         Me.BackPanel = New RenlevoControls.PanelFormBack()
@@ -796,11 +795,8 @@ Partial Class SpreadUnStackDataFrm
         Me.PanelExByGroup.ResumeLayout(False)
         Me.PanelExByGroup.PerformLayout()
         Me.ContentPanel.ResumeLayout(False)
-        '
-        'CloseButton2
-        '
-        Me.CloseButton2.Name = "CloseButton2"
-        Me.Controls.Add(Me.CloseButton2)
+        ' The button beside the label columns' box, which the rest of the form calls CloseButton2.
+        Me.CloseButton2 = Me.BtnLabelColumns
         Me.ResumeLayout(False)
 
     End Sub

@@ -34,7 +34,7 @@ Partial Public NotInheritable Class SpreadUnStackDataFrm
         CheckBoxRemoveMissingVals.Checked = CBool(ImageFactory.ReadSetting(ImageFactory.GridArea.Procedures, Me.Name, StringTable.ReadString(388165), CStr(False), 500))
     End Sub
 
-    Private Sub OnSpreadModeChanged(sender As Object, e As EventArgs)
+    Private Sub OnSpreadModeChanged(sender As Object, e As EventArgs) Handles FirstRadioButton.CheckedChanged, SecondRadioButton.CheckedChanged, ThirdRadioButton.CheckedChanged
         Dim radio As RadioButton = CType(sender, RadioButton)
         ' Checking one button also unchecks another, so this handler runs for both. Acting only on
         ' the checked one keeps the layout from being applied twice.
@@ -63,23 +63,23 @@ Partial Public NotInheritable Class SpreadUnStackDataFrm
         End If
     End Sub
 
-    Private Sub BrowseFirstWatermark(sender As Object, e As EventArgs)
+    Private Sub BrowseFirstWatermark(sender As Object, e As EventArgs) Handles ResetButton2.Click
         VarSelFrm.PromptForVariable(FilterTextBox.Text, True, False, StringTable.ReadString(475660), "", Me)
     End Sub
 
-    Private Sub BrowseSecondWatermark(sender As Object, e As EventArgs)
+    Private Sub BrowseSecondWatermark(sender As Object, e As EventArgs) Handles ApplyButton2.Click
         VarSelFrm.PromptForVariable(NameTextBox.Text, True, False, StringTable.ReadString(475725), "", Me)
     End Sub
 
-    Private Sub BrowseThirdWatermark(sender As Object, e As EventArgs)
+    Private Sub BrowseThirdWatermark(sender As Object, e As EventArgs) Handles CancelButton.Click
         VarSelFrm.PromptForVariable(SearchTextBox.Text, False, True, StringTable.ReadString(475786), "", Me)
     End Sub
 
-    Private Sub BrowseFourthWatermark(sender As Object, e As EventArgs)
+    Private Sub BrowseFourthWatermark(sender As Object, e As EventArgs) Handles CloseButton2.Click
         VarSelFrm.PromptForVariable(EmailTextBox.Text, True, False, StringTable.ReadString(475889), "", Me)
     End Sub
 
-    Private Sub ApplyWatermarks(sender As Object, e As EventArgs)
+    Private Sub ApplyWatermarks(sender As Object, e As EventArgs) Handles SecondaryButton.Click
         ' Nothing happens when UpdateVersionMajor is nonzero, so the click is silently ignored.
         If GlobalSettings.UpdateVersionMajor = 0 Then
             ApplyUnstack()
@@ -92,31 +92,31 @@ Partial Public NotInheritable Class SpreadUnStackDataFrm
         End If
     End Sub
 
-    Private Sub CloseOnClick(sender As Object, e As EventArgs)
+    Private Sub CloseOnClick(sender As Object, e As EventArgs) Handles PrimaryButton.Click
         If GlobalSettings.UpdateVersionMajor = 0 Then
             Me.Close()
         End If
     End Sub
 
-    Private Sub ClickFirstButton(sender As Object, e As EventArgs)
+    Private Sub ClickFirstButton(sender As Object, e As EventArgs) Handles FilterTextBox.DoubleClick
         ' The click is forwarded, so one handler serves both buttons. PerformClick does nothing if
         ' the target cannot be selected.
         ResetButton2.PerformClick()
     End Sub
 
-    Private Sub ClickSecondButton(sender As Object, e As EventArgs)
+    Private Sub ClickSecondButton(sender As Object, e As EventArgs) Handles NameTextBox.DoubleClick
         ApplyButton2.PerformClick()
     End Sub
 
-    Private Sub ClickThirdButton(sender As Object, e As EventArgs)
+    Private Sub ClickThirdButton(sender As Object, e As EventArgs) Handles SearchTextBox.DoubleClick
         CancelButton.PerformClick()
     End Sub
 
-    Private Sub ClickFourthButton(sender As Object, e As EventArgs)
+    Private Sub ClickFourthButton(sender As Object, e As EventArgs) Handles EmailTextBox.DoubleClick
         CloseButton2.PerformClick()
     End Sub
 
-    Private Sub ResetDefaults(sender As Object, e As EventArgs)
+    Private Sub ResetDefaults(sender As Object, e As EventArgs) Handles BtnReset.Click
         ThirdRadioButton.Checked = True
         FilterTextBox.Text = ""
         ' This spin-box value matches the stored default of 2 in LoadSettings.
@@ -131,7 +131,7 @@ Partial Public NotInheritable Class SpreadUnStackDataFrm
         CheckBoxRemoveMissingVals.Checked = False
     End Sub
 
-    Private Sub ShowHelp(sender As Object, e As EventArgs)
+    Private Sub ShowHelp(sender As Object, e As EventArgs) Handles BtnHelp.Click
         HelpLauncher.OpenHelpTopic(StringTable.ReadString(475936), 0)
     End Sub
 
