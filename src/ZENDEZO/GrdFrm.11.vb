@@ -159,7 +159,7 @@ Partial Public NotInheritable Class GrdFrm
 
         If buttonName = OrangeButtonTwo.Name Then
             Menu_File_New.PerformClick()
-        ElseIf buttonName = OrangeButtonThree.Name Then
+        ElseIf buttonName = Btn_Open.Name Then
             Menu_File_Open.PerformClick()
         ElseIf buttonName = OrangeButtonFour.Name Then
             Menu_File_Last1.PerformClick()
@@ -185,7 +185,7 @@ Partial Public NotInheritable Class GrdFrm
             GetButton01().Enabled = False
             GetButton01().Enabled = True
         ElseIf buttonName = GetButtonOrangeSecond().Name Then
-            Umber.PerformClick()
+            Menu_Data_GroupBy_Edit.PerformClick()
             GetButtonOrangeSecond().Enabled = False
             GetButtonOrangeSecond().Enabled = True
         ElseIf buttonName = OrangeButtonSix.Name Then
@@ -251,7 +251,7 @@ Partial Public NotInheritable Class GrdFrm
 
     Private Sub ForwardClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
-        MenuItemFive.PerformClick()
+        Menu_View_Toolbar.PerformClick()
 
     End Sub
 
@@ -339,7 +339,7 @@ Partial Public NotInheritable Class GrdFrm
 
         MainPanel.Visible = expanded
         _menuRefreshFlag = expanded
-        MenuItemFive.Checked = expanded
+        Menu_View_Toolbar.Checked = expanded
 
         If expanded Then
             ImageFactory.StylePanel(MainPanel)
@@ -377,7 +377,7 @@ Partial Public NotInheritable Class GrdFrm
 
         PanelTop.Visible = visible
         _toolbarVisibleFlag = visible
-        MenuItemSix.Checked = visible
+        Menu_View_BottomBar.Checked = visible
 
     End Sub
 

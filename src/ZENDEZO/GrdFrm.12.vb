@@ -333,7 +333,7 @@ Partial Public NotInheritable Class GrdFrm
         _cellValue = Sheet.ActiveCell.Value
 
 
-        PreviewSpread.EditingControl.ContextMenuStrip = ContextMenuMain
+        PreviewSpread.EditingControl.ContextMenuStrip = Context_FormulaBox
 
         Context_Formula_Undo.Enabled = False      '3/23/2014  To ensure its always disabled here.
 

@@ -265,7 +265,7 @@ Partial Public NotInheritable Class GrdFrm
         _cellValue = Spread.ActiveSheet.ActiveCell.Value
 
         GetOrangeButtonSeven().Visible = False
-        Spread.EditingControl.ContextMenuStrip = ContextMenuMain
+        Spread.EditingControl.ContextMenuStrip = Context_FormulaBox
 
         Context_Formula_Undo.Enabled = False
         ' With the session set to Fatal, OnEditMenuOpening keeps the copy-with-filter items

@@ -222,12 +222,12 @@ Partial Public NotInheritable Class GrdFrm
         If state = True Then
             GlobalSettings.DecimalSeparatorIndex = 1
             'showing
-            Me.VarInfoHoldMenuItem.Checked = True
+            Me.Menu_View_ShowValueLabels.Checked = True
         Else
 
             GlobalSettings.DecimalSeparatorIndex = 0
             'hidden
-            Me.VarInfoHoldMenuItem.Checked = False
+            Me.Menu_View_ShowValueLabels.Checked = False
         End If
     End Sub
 

@@ -46,7 +46,7 @@ Partial Public NotInheritable Class GrdFrm
                 ExecuteEditCommand(7)
             Case Menu_Edit_Clear.Name, Context_Edit_Clear.Name, Context_EditVI_Clear.Name
                 ExecuteEditCommand(5)
-            Case MenuItemBlankCellFilter.Name
+            Case Menu_Edit_AddRowsCols.Name
                 ExecuteEditCommand(34)
             Case Menu_Edit_Insert.Name ' Rows or Columns (dependent on selection.)
                 ExecuteEditCommand(3)
@@ -208,11 +208,11 @@ Partial Public NotInheritable Class GrdFrm
                 ToggleActiveView()
             Case GetMenuItem23().Name
                 ToggleDescStat()
-            Case MenuItemFlag.Name
+            Case Menu_View_ShowValueLabels.Name
                 ToggleFlagAndRefresh()
-            Case MenuItemFive.Name
+            Case Menu_View_Toolbar.Name
                 TogglePanel()
-            Case MenuItemSix.Name
+            Case Menu_View_BottomBar.Name
                 ToggleSidePanel()
             Case GetMenuItem15().Name
                 ToggleFormulaPanel()
@@ -228,15 +228,15 @@ Partial Public NotInheritable Class GrdFrm
     ''' unchecked.
     ''' </summary>
     Private Sub UpdateZoomMenuChecks(ByVal sender As Object, ByVal e As System.EventArgs)
-        SecondaryMenu.Checked = PreviewSpread.ZoomFactor = 0.4F
-        MenuItem012.Checked = PreviewSpread.ZoomFactor = 0.5F
-        MenuItem02.Checked = PreviewSpread.ZoomFactor = 0.75F
-        MenuItem03.Checked = PreviewSpread.ZoomFactor = 1.0F
-        MenuItem042.Checked = PreviewSpread.ZoomFactor = 1.25F
-        MenuItem05.Checked = PreviewSpread.ZoomFactor = 1.5F
-        MenuItem062.Checked = PreviewSpread.ZoomFactor = 2.0F
-        MenuItem072.Checked = PreviewSpread.ZoomFactor = 3.0F
-        MenuItem08.Checked = PreviewSpread.ZoomFactor = 4.0F
+        Menu_View_Zoom_40.Checked = PreviewSpread.ZoomFactor = 0.4F
+        Menu_View_Zoom_50.Checked = PreviewSpread.ZoomFactor = 0.5F
+        Menu_View_Zoom_75.Checked = PreviewSpread.ZoomFactor = 0.75F
+        Menu_View_Zoom_100.Checked = PreviewSpread.ZoomFactor = 1.0F
+        Menu_View_Zoom_125.Checked = PreviewSpread.ZoomFactor = 1.25F
+        Menu_View_Zoom_150.Checked = PreviewSpread.ZoomFactor = 1.5F
+        Menu_View_Zoom_200.Checked = PreviewSpread.ZoomFactor = 2.0F
+        Menu_View_Zoom_300.Checked = PreviewSpread.ZoomFactor = 3.0F
+        Menu_View_Zoom_400.Checked = PreviewSpread.ZoomFactor = 4.0F
     End Sub
 
 #End Region

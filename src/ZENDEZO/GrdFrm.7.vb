@@ -21,7 +21,7 @@ Partial Public NotInheritable Class GrdFrm
         Name = CType(sender, ToolStripMenuItem).Name
         Dim NLFrm As NameLabelFrm
         Dim VLFrm As ValueLabelFrm
-        If Name = MenuItem19.Name OrElse Name = Menu_Data_VariableInfo_Name.Name Then
+        If Name = Menu_Data_Rename.Name OrElse Name = Menu_Data_VariableInfo_Name.Name Then
             NLFrm = New NameLabelFrm(0, True)
             Dim response As System.Windows.Forms.DialogResult
             response = NLFrm.ShowDialog()
@@ -54,33 +54,33 @@ Partial Public NotInheritable Class GrdFrm
             EditTransform(ProcDataHelpers.GetActiveColumnNumber(), 0)
         ElseIf Name = EditNoteMenuItem.Name Then
             AppHost.ActiveDataFactory.GetDatabase().EditVarInfoNote()
-		ElseIf Name = Raven.Name Then
+		ElseIf Name = Menu_Data_VariableInfo_GroupBy.Name Then
 			Call RunGroupBySubCommand(5, CType(Me, System.Windows.Forms.Form))
-		ElseIf Name = SelectVariablesMenuItem.Name Then
+		ElseIf Name = Menu_Data_VariableInfo_Filter.Name Then
 			Call FilterSubs(5, CType(Me, System.Windows.Forms.Form))
 		ElseIf Name = Menu_Data_Font.Name Then
 			Call ExecuteEditCommand(19)
-		ElseIf Name = Umber.Name Then
+		ElseIf Name = Menu_Data_GroupBy_Edit.Name Then
 			Call RunGroupBySubCommand(3, CType(Me, System.Windows.Forms.Form))
-		ElseIf Name = Velvet.Name Then
+		ElseIf Name = Menu_Data_GroupBy_Activate.Name Then
 			Call RunGroupBySubCommand(2, CType(Me, System.Windows.Forms.Form))
-		ElseIf Name = SelectRowsMenuItem.Name Then
+		ElseIf Name = Menu_Data_Filter_Edit.Name Then
 			Call FilterSubs(3, CType(Me, System.Windows.Forms.Form))
-		ElseIf Name = SelectColumnsMenuItem.Name Then
+		ElseIf Name = Menu_Data_Filter_Activate.Name Then
 			Call FilterSubs(2, CType(Me, System.Windows.Forms.Form))
-		ElseIf Name = SelectNonContigColumnsMenuItem.Name Then
+		ElseIf Name = Menu_Data_Filter_HideRows.Name Then
 			Call FilterSubs(4, CType(Me, System.Windows.Forms.Form))
 		ElseIf Name = Menu_Data_Transformations_Edit.Name Then
 			EditTransform(0, 0)
 		ElseIf Name = Menu_Data_Transformations_IfThenEdit.Name Then
 			EditTransform(0, 1)
-		ElseIf Name = FillSeriesEditMenuItem.Name Then
+		ElseIf Name = Menu_Data_Transformations_RecodeEdit.Name Then
 			EditTransform(0, 2)
-		ElseIf Name = AutoRecalculateMenuItem.Name Then
+		ElseIf Name = Menu_Data_Transformations_AutoRecalc.Name Then
 			ToggleAutoRecalcTransState()
 		ElseIf Name = Menu_Data_Transformations_RecalcAll.Name Then
 			Call ExecuteEditCommand(15)
-		ElseIf Name = DefineValueLabelsMenuItem.Name Then
+		ElseIf Name = Menu_Data_ValueLabels_ListManager.Name Then
 			VLFrm = New ValueLabelFrm(CType(Me, System.Windows.Forms.Form))
 			Dim response As System.Windows.Forms.DialogResult
 			response = VLFrm.ShowDialog()
@@ -89,11 +89,11 @@ Partial Public NotInheritable Class GrdFrm
             ShowSortDialog()
         ElseIf Name = Menu_Data_Fill.Name Then
             Call ExecuteEditCommand(17)
-        ElseIf Name = RecodeMenuItem.Name Then
+        ElseIf Name = Menu_Data_Stack.Name Then
 			Call ExecuteEditCommand(20)
-		ElseIf Name = BatchReplacementMenuItem.Name Then
+		ElseIf Name = Menu_Data_Unstack.Name Then
 			Call ExecuteEditCommand(21)
-		ElseIf Name = MenuItem182.Name Then
+		ElseIf Name = Menu_Data_Contrasts.Name Then
 			Call ExecuteEditCommand(22)
 		ElseIf Name = Menu_Data_DataEntrySearch.Name Then
 			Dim ret As Boolean
@@ -107,7 +107,7 @@ Partial Public NotInheritable Class GrdFrm
 		VC = ProcDataHelpers.GetActiveColumnNumber()
         ' The captions embed the active column number. With column 3 active, this reads string
         ' 419391 followed by "3".
-        MenuItem19.Text = StringTable.ReadString(419391) & VC
+        Menu_Data_Rename.Text = StringTable.ReadString(419391) & VC
 		Menu_Data_VariableInfo.Text = StringTable.ReadString(419422) & VC & StringTable.ReadString(419439)
 		' The font item shows only while the preview grid has focus at refresh time.
 		Menu_Data_Font.Visible = PreviewSpread.ContainsFocus

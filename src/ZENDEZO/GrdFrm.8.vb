@@ -100,7 +100,7 @@ Private Sub OnContextMenuItemClick(ByVal eventSender As System.Object, ByVal eve
             Case Context_Edit_VarInfo_Note.Name
                 Menu_Data_VariableInfo_Note.PerformClick()
             Case Sable.Name
-                Raven.PerformClick()
+                Menu_Data_VariableInfo_GroupBy.PerformClick()
             Case MenuItem142.Name
                 VariableInfoItem9.PerformClick()
             Case GetMenuItemSlot14().Name
@@ -132,7 +132,7 @@ Private Sub OnContextMenuItemClick(ByVal eventSender As System.Object, ByVal eve
                     Case 7
                         Menu_Data_VariableInfo_Note.PerformClick()
                     Case 8
-                        Raven.PerformClick()
+                        Menu_Data_VariableInfo_GroupBy.PerformClick()
                     Case 9
                         VariableInfoItem9.PerformClick()
                     Case 10
@@ -150,9 +150,9 @@ Private Sub OnContextMenuItemClick(ByVal eventSender As System.Object, ByVal eve
             Case ContextItem3.Name, GetMenuItemSecondary().Name
                 MenuTarget3.PerformClick()
             Case Yarrow.Name
-                Umber.PerformClick()
+                Menu_Data_GroupBy_Edit.PerformClick()
             Case Zephyr.Name, GetAmber().Name
-                Velvet.PerformClick()
+                Menu_Data_GroupBy_Activate.PerformClick()
             Case Context_Edit_Transformations_Edit.Name
                 Menu_Data_Transformations_Edit.PerformClick()
             Case Context_Edit_Transformations_IfThenEdit.Name

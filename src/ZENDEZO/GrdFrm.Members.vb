@@ -437,7 +437,7 @@ Partial Public NotInheritable Class GrdFrm
         Return PanelMain
     End Function
     Friend Function GetVelvet() As System.Windows.Forms.ToolStripMenuItem
-        Return Velvet
+        Return Menu_Data_GroupBy_Activate
     End Function
     Friend Function GetDropDownPopupMain() As RenlevoControls.DropDownButtonOrangeCustomPopup
         Return DropDownPopupMain

@@ -61,9 +61,6 @@ Partial Class GrdFrm
     Public WithEvents Menu_Window_OutputSaved1 As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Menu_Window_OutputSaved2 As System.Windows.Forms.ToolStripMenuItem
 
-    Friend WithEvents MenuItem10 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem11 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem9 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuItem7 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuItem8 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuItem6 As System.Windows.Forms.ToolStripMenuItem
@@ -97,11 +94,9 @@ Partial Class GrdFrm
     Friend WithEvents ActionButton As RenlevoControls.ButtonOrange
     Friend WithEvents OrangeButton As RenlevoControls.ButtonOrange
     Friend WithEvents OrangeButtonTwo As RenlevoControls.ButtonOrange
-    Friend WithEvents OrangeButtonThree As RenlevoControls.ButtonOrange
     Friend WithEvents OrangeButtonFour As RenlevoControls.ButtonOrange
     Friend WithEvents OrangeButtonFive As RenlevoControls.ButtonOrange
     Friend WithEvents TransformationsMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Umber As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents OrangeButtonSix As RenlevoControls.ButtonOrange
     Friend WithEvents OrangeButtonTen As RenlevoControls.ButtonOrange
     Friend WithEvents OrangeButtonEleven As RenlevoControls.ButtonOrange
@@ -109,14 +104,11 @@ Partial Class GrdFrm
     Friend WithEvents OrangeButtonNine As RenlevoControls.ButtonOrange
     Friend WithEvents DataEntrySearchButton As RenlevoControls.ButtonOrange
     Friend WithEvents PanelMain As RenlevoControls.PanelNC
-    Friend WithEvents MenuItemFive As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents DropDownPopupSecond As RenlevoControls.DropDownButtonOrangeCustomPopup
     Friend WithEvents DropDownPopupMain As RenlevoControls.DropDownButtonOrangeCustomPopup
     Friend WithEvents Button03 As RenlevoControls.ButtonNC
     Friend WithEvents PanelTop As RenlevoControls.PanelNC
-    Friend WithEvents MenuItemSix As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SplitContainer1 As RenlevoControls.SplitContainerNC
-    Friend WithEvents ContextMenuMain As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents MenuItemSlot13 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuItem162 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AddCaseMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -132,48 +124,19 @@ Partial Class GrdFrm
     Friend WithEvents MenuItem153 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SeparatorB As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents PanelCurved As RenlevoControls.PanelCurvedNC
-    Friend WithEvents MenuItemThree As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItemFour As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents HoverButtonSecondary As RenlevoControls.ButtonNC
-    Friend WithEvents VarInfoHoldMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PanelHeader As RenlevoControls.PanelNC
     Friend WithEvents CurvedPanel As RenlevoControls.PanelCurvedNC
     Friend WithEvents CurvedPanel2 As RenlevoControls.PanelCurvedNC
-    Friend WithEvents MenuItem23 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents FirstMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuItemB As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ContentPanel As RenlevoControls.PanelNC
-    Friend WithEvents MenuItem15 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PanelCurvedAlt As RenlevoControls.PanelCurvedNC
     Friend WithEvents SpacerPanel As RenlevoControls.PanelNC
     Friend WithEvents PanelLegend As RenlevoControls.PanelNC
     Friend WithEvents MenuItemTertiary As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItemBlankCellFilter As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItemFlag As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents SecondaryMenu As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem012 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem02 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem03 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem042 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem05 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem062 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem072 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem08 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem19 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents NoteMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents EditNoteMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Raven As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents SelectVariablesMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Velvet As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents SelectRowsMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents SelectColumnsMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents SelectNonContigColumnsMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents FillSeriesEditMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents AutoRecalculateMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents DefineValueLabelsMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents RecodeMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents BatchReplacementMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem182 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuItem113 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuItem12 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuItem133 As System.Windows.Forms.ToolStripMenuItem
@@ -204,45 +167,16 @@ Partial Class GrdFrm
     Friend WithEvents MenuItem173 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ClickSubscribedOrangeButton As RenlevoControls.ButtonOrange
     Friend WithEvents Label01 As RenlevoControls.LabelNC
-    Friend WithEvents MenuItemOne As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem18 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents VarInfoContextMenu As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents ContextMenu1 As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents Separator04 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents MenuItemSlot1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItemSlot2 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem163 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItemSlot5 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItemSlot8 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItemSlot9 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItemSlot7 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItemSlot6 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItemSlot10 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItemSlot11 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItemSlot3 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItemSlot4 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem032 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem06 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem07 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem052 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem04 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem082 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem09 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem01 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem022 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents FileExportToRMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents FileExportSubsetToRMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItemTwo As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents PurchaseMenuItem As System.Windows.Forms.ToolStripMenuItem
 
     Friend Function GetMenuItem10() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItem10
+        Return Menu_Help_ContactUs
     End Function
     Friend Function GetMenuItem11() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItem11
+        Return Menu_Help_HelpUpdater
     End Function
     Friend Function GetMenuItem9() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItem9
+        Return Menu_Help_GettingStartedWindow
     End Function
     Friend Function GetMenuItem7() As System.Windows.Forms.ToolStripMenuItem
         Return MenuItem7
@@ -374,10 +308,10 @@ Partial Class GrdFrm
         Return PanelCurved
     End Function
     Friend Function GetMenuItemThree() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItemThree
+        Return Menu_View_VarInfo
     End Function
     Friend Function GetMenuItemFour() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItemFour
+        Return Menu_View_RotateVIView
     End Function
     Friend Function GetHoverButtonSecondary() As RenlevoControls.ButtonNC
         Return HoverButtonSecondary
@@ -392,10 +326,10 @@ Partial Class GrdFrm
         Return CurvedPanel2
     End Function
     Friend Function GetMenuItem23() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItem23
+        Return Menu_View_DescStat
     End Function
     Friend Function GetMenuItem15() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItem15
+        Return Menu_View_FormulaBar
     End Function
     Friend Function GetZoomTrackBar() As System.Windows.Forms.TrackBar
         Return zoomTrackBar
@@ -419,7 +353,7 @@ Partial Class GrdFrm
         Return MenuItemQuinary
     End Function
     Friend Function GetSeparatorMain() As System.Windows.Forms.ToolStripSeparator
-        Return formulaSeparator2
+        Return Context_Formula_Separator2
     End Function
 
     'NOTE: The following procedure is required by the Windows Form Designer
@@ -452,40 +386,23 @@ Partial Class GrdFrm
         Me.Window_Gallery = New System.Windows.Forms.ToolStripMenuItem()
         Me.Window_Gallery.Name = "Window_Gallery"
         Me._components = New System.ComponentModel.Container()
-        Me.dataVariableInfoGroupOrderItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Data_VariableInfo_Transformation = New System.Windows.Forms.ToolStripMenuItem()
-        Me.dataVariableInfoNoteItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.dataVariableInfoFilterItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Data_Font = New System.Windows.Forms.ToolStripMenuItem()
         Me._MnuData_5 = New System.Windows.Forms.ToolStripSeparator()
-        Me.dataFilterEditItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.dataSeparator61 = New System.Windows.Forms.ToolStripSeparator()
-        Me.dataFilterActivateItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.dataFilterHideRowsItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.dataTransformationsMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Data_Transformations_Edit = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Data_Transformations_IfThenEdit = New System.Windows.Forms.ToolStripMenuItem()
-        Me.dataTransformationsRecodeEditItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.dataSeparator60 = New System.Windows.Forms.ToolStripSeparator()
-        Me.dataTransformationsAutoRecalcItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Data_Transformations_RecalcAll = New System.Windows.Forms.ToolStripMenuItem()
-        Me.dataValueLabelsMenu = New System.Windows.Forms.ToolStripMenuItem()
-        Me.dataValueLabelsListManagerItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Data_Sort = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Data_Fill = New System.Windows.Forms.ToolStripMenuItem()
-        Me.dataStackItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.dataUnstackItem = New System.Windows.Forms.ToolStripMenuItem()
         Me._MnuData_12 = New System.Windows.Forms.ToolStripSeparator()
         Me._MnuEdit_11 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripSeparator7 = New System.Windows.Forms.ToolStripSeparator()
-        Me.fileDescriptionItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.separator47 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripSeparator13 = New System.Windows.Forms.ToolStripSeparator()
         Me.panel225 = New RenlevoControls.PanelNC()
         Me.panel14 = New RenlevoControls.PanelNC()
         Me.Menu_Edit_Insert = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Edit_Delete = New System.Windows.Forms.ToolStripMenuItem()
-        Me.editAddRowsColsItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Edit_RowsCols = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Edit_ResizeRC_Defaults = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Edit_ResizeRC_DataTitles = New System.Windows.Forms.ToolStripMenuItem()
@@ -494,24 +411,13 @@ Partial Class GrdFrm
         Me.Context_Edit_Insert = New System.Windows.Forms.ToolStripMenuItem()
         Me.Context_Edit_Delete = New System.Windows.Forms.ToolStripMenuItem()
         Me.separator45 = New System.Windows.Forms.ToolStripSeparator()
-        Me.contextAddRowsColsItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.contextFilterMenu = New System.Windows.Forms.ToolStripMenuItem()
-        Me.contextFilterEditItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.separator2 = New System.Windows.Forms.ToolStripSeparator()
-        Me.contextFilterActivateItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.contextFilterHideRowsItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.contextTransformationsMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.Context_Edit_Transformations_Edit = New System.Windows.Forms.ToolStripMenuItem()
         Me.Context_Edit_Transformations_IfThenEdit = New System.Windows.Forms.ToolStripMenuItem()
-        Me.contextTransformationsRecodeEditItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.separator18 = New System.Windows.Forms.ToolStripSeparator()
-        Me.contextTransformationsAutoRecalcItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.Context_Edit_Transformations_RecalcAll = New System.Windows.Forms.ToolStripMenuItem()
-        Me.fileExportAccessItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.separator19 = New System.Windows.Forms.ToolStripSeparator()
-        Me.fileExportSubsetAccessItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.separator20 = New System.Windows.Forms.ToolStripSeparator()
-        Me.viewShowValueLabelsItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_File_New = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_File_Open = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_File_Save = New System.Windows.Forms.ToolStripMenuItem()
@@ -519,18 +425,9 @@ Partial Class GrdFrm
         Me.FavoritesButton = New RenlevoControls.DropDownButtonOrange()
         Me.RecentButton = New RenlevoControls.DropDownButtonOrange()
         Me.CurrentButton = New RenlevoControls.DropDownButtonOrange()
-        Me.fileExportSubsetS0Item = New System.Windows.Forms.ToolStripMenuItem()
-        Me.fileExportSubsetS0zItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.exportSubsetSeparator15 = New System.Windows.Forms.ToolStripSeparator()
-        Me.fileExportSubsetAccess97Item = New System.Windows.Forms.ToolStripMenuItem()
-        Me.fileExportSubsetExcel97Item = New System.Windows.Forms.ToolStripMenuItem()
-        Me.fileExportSubsetExcelItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.exportSubsetSeparator16 = New System.Windows.Forms.ToolStripSeparator()
-        Me.fileExportSubsetCsvItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.fileExportSubsetDelimitedItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.fileExportSubsetFixedItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.exportSubsetSeparator17 = New System.Windows.Forms.ToolStripSeparator()
-        Me.fileExportSubsetOtherItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.exportSubsetSeparator67 = New System.Windows.Forms.ToolStripSeparator()
         Me.separator9 = New System.Windows.Forms.ToolStripSeparator()
         Me.statusFilterButton = New RenlevoControls.ButtonOrange()
@@ -552,41 +449,23 @@ Partial Class GrdFrm
         Me.Menu_Tools_Macros = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Tools_Calculators = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Tools_Data = New System.Windows.Forms.ToolStripMenuItem()
-        Me.helpUpdaterItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.Context_Edit_VarInfo_Name = New System.Windows.Forms.ToolStripMenuItem()
         Me.Context_Edit_VarInfo_Label = New System.Windows.Forms.ToolStripMenuItem()
         Me.Context_Edit_VarInfo_DataType = New System.Windows.Forms.ToolStripMenuItem()
         Me.Context_Edit_VarInfo_Format = New System.Windows.Forms.ToolStripMenuItem()
         Me.Context_Edit_VarInfo_ValueLabels = New System.Windows.Forms.ToolStripMenuItem()
-        Me.contextVarInfoValueOrderItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.Context_Edit_VarInfo_Transformation = New System.Windows.Forms.ToolStripMenuItem()
-        Me.contextVarInfoNoteItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.contextVarInfoFilterItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.Context_Edit_Sort = New System.Windows.Forms.ToolStripMenuItem()
         Me.Context_Edit_Fill = New System.Windows.Forms.ToolStripMenuItem()
         Me.helpPanel = New RenlevoControls.PanelNC()
         Me.showHideToolbarButton = New RenlevoControls.ButtonOrange()
         Me.toolsSeparator46 = New System.Windows.Forms.ToolStripSeparator()
-        Me.viContextRenameItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.contextRenameItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.fileRecentMenu = New System.Windows.Forms.ToolStripMenuItem()
-        Me.dataMenu = New System.Windows.Forms.ToolStripMenuItem()
-        Me.dataRenameItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Data_VariableInfo = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Data_VariableInfo_Name = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Data_VariableInfo_Label = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Data_VariableInfo_DataType = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Data_VariableInfo_Format = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Data_VariableInfo_ValueLabel = New System.Windows.Forms.ToolStripMenuItem()
-        Me.viewZoom40Item = New System.Windows.Forms.ToolStripMenuItem()
-        Me.viewZoom50Item = New System.Windows.Forms.ToolStripMenuItem()
-        Me.viewZoom75Item = New System.Windows.Forms.ToolStripMenuItem()
-        Me.viewZoom100Item = New System.Windows.Forms.ToolStripMenuItem()
-        Me.viewZoom125Item = New System.Windows.Forms.ToolStripMenuItem()
-        Me.viewZoom150Item = New System.Windows.Forms.ToolStripMenuItem()
-        Me.viewZoom200Item = New System.Windows.Forms.ToolStripMenuItem()
-        Me.viewZoom300Item = New System.Windows.Forms.ToolStripMenuItem()
-        Me.viewZoom400Item = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Help = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Help_SpreadsheetHelp = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Help_MoreHelp = New System.Windows.Forms.ToolStripMenuItem()
@@ -595,7 +474,6 @@ Partial Class GrdFrm
         Me.helpSeparator51 = New System.Windows.Forms.ToolStripSeparator()
         Me.Menu_Help_LicenseKey = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Help_Citation = New System.Windows.Forms.ToolStripMenuItem()
-        Me.helpContactUsItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.helpSeparator11 = New System.Windows.Forms.ToolStripSeparator()
         Me.Menu_Help_Support = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Help_Updates = New System.Windows.Forms.ToolStripMenuItem()
@@ -604,16 +482,10 @@ Partial Class GrdFrm
         Me.Menu_Help_About = New System.Windows.Forms.ToolStripMenuItem()
         Me.helpSeparator57 = New System.Windows.Forms.ToolStripSeparator()
         Me.helpSeparator58 = New System.Windows.Forms.ToolStripSeparator()
-        Me.helpImportItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.helpExportItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.helpTransformationsItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.helpFiltersItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.helpSeparator59 = New System.Windows.Forms.ToolStripSeparator()
         Me.Menu_Tools = New System.Windows.Forms.ToolStripMenuItem()
         Me.P_200_MacroHome = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Tools_Macros_Play = New System.Windows.Forms.ToolStripMenuItem()
-        Me.viewFormulaBarItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.viewSeparator50 = New System.Windows.Forms.ToolStripSeparator()
         Me.layoutPanel = New System.Windows.Forms.TableLayoutPanel()
         Me.statusRowLabel = New RenlevoControls.LabelNC()
         Me.statusColumnLabel = New RenlevoControls.LabelNC()
@@ -633,9 +505,7 @@ Partial Class GrdFrm
         Me.statusFilterGroupBySepPanel = New RenlevoControls.PanelNC()
         Me.panel25 = New RenlevoControls.PanelNC()
         Me.panel26 = New RenlevoControls.PanelNC()
-        Me.fileSaveSubsetItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.fileSeparator62 = New System.Windows.Forms.ToolStripSeparator()
-        Me.fileExportSubsetMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.descStatCloseButton = New RenlevoControls.ButtonNC()
         Me.descStatCollapsedCurvedPanel = New RenlevoControls.PanelCurvedNC()
         Me.descStatOpenButton = New RenlevoControls.ButtonNC()
@@ -645,11 +515,9 @@ Partial Class GrdFrm
         Me.descStatSumList2Item = New System.Windows.Forms.ToolStripMenuItem()
         Me.fpsDsContextMenu = New System.Windows.Forms.ContextMenuStrip(Me._components)
         Me.Context_FPSDS_Undo = New System.Windows.Forms.ToolStripMenuItem()
-        Me.fpsDsRedoItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator146 = New System.Windows.Forms.ToolStripSeparator()
         Me.Context_FPSDS_Copy = New System.Windows.Forms.ToolStripMenuItem()
         Me.separator148 = New System.Windows.Forms.ToolStripSeparator()
-        Me.fpsDsRenameItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.Context_FPSDS_CopyAll = New System.Windows.Forms.ToolStripMenuItem()
         Me.separator147 = New System.Windows.Forms.ToolStripSeparator()
         Me.Menu_Edit_CopyAll = New System.Windows.Forms.ToolStripMenuItem()
@@ -663,11 +531,7 @@ Partial Class GrdFrm
         Me.Context_FPSDS_Insert = New System.Windows.Forms.ToolStripMenuItem()
         Me.Context_FPSDS_Delete = New System.Windows.Forms.ToolStripMenuItem()
         Me.separator151 = New System.Windows.Forms.ToolStripSeparator()
-        Me.viContextHideTableItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.separator150 = New System.Windows.Forms.ToolStripSeparator()
-        Me.fpsDsChooseStatisticsItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.fpsDsHideTableItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.fpsDsFormatItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.separator152 = New System.Windows.Forms.ToolStripSeparator()
         Me.separator153 = New System.Windows.Forms.ToolStripSeparator()
         Me.separator65 = New System.Windows.Forms.ToolStripSeparator()
@@ -676,17 +540,14 @@ Partial Class GrdFrm
         Me._MnuData_10 = New System.Windows.Forms.ToolStripSeparator()
         Me.P_260_DataMerge_1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.separator144 = New System.Windows.Forms.ToolStripSeparator()
-        Me.dataMatchingMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.P_297_DataMatchOptimal_1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.P_299_DataMatchGreedy_1 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.dataMatchSeparator49 = New System.Windows.Forms.ToolStripSeparator()
         Me.P_287_DataSim_1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.separator10 = New System.Windows.Forms.ToolStripSeparator()
         Me.P_093_DataReport_1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.P_023_DataScreening_2 = New System.Windows.Forms.ToolStripMenuItem()
         Me.grubbsTest1bItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.descStatSumList1Item = New System.Windows.Forms.ToolStripMenuItem()
-        Me.dataClusterRandMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.clustMeans1Item = New System.Windows.Forms.ToolStripMenuItem()
         Me.clustProps1Item = New System.Windows.Forms.ToolStripMenuItem()
         Me.clustRates1Item = New System.Windows.Forms.ToolStripMenuItem()
@@ -710,7 +571,6 @@ Partial Class GrdFrm
         Me.label22 = New RenlevoControls.LabelNC()
         Me.panel21 = New RenlevoControls.PanelNC()
         Me.ToolStripSeparator135 = New System.Windows.Forms.ToolStripSeparator()
-        Me.dataRandomSamplingMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.srs1Item = New System.Windows.Forms.ToolStripMenuItem()
         Me.stratRs1Item = New System.Windows.Forms.ToolStripMenuItem()
         Me.randomSamplingSeparator98 = New System.Windows.Forms.ToolStripSeparator()
@@ -726,19 +586,9 @@ Partial Class GrdFrm
         Me.stratRsGroup2Item = New System.Windows.Forms.ToolStripMenuItem()
         Me.P_511_RandLists_3 = New System.Windows.Forms.ToolStripMenuItem()
         Me.separator165 = New System.Windows.Forms.ToolStripSeparator()
-        Me.dataVariableInfoGroupByItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.contextEditVarInfoGroupByItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.dataGroupByMenu = New System.Windows.Forms.ToolStripMenuItem()
-        Me.dataGroupByEditItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.separator170 = New System.Windows.Forms.ToolStripSeparator()
-        Me.dataGroupByActivateItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.dataFilterMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.statusGroupByButton = New RenlevoControls.ButtonOrange()
-        Me.contextGroupByMenu = New System.Windows.Forms.ToolStripMenuItem()
-        Me.contextGroupByEditItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.separator171 = New System.Windows.Forms.ToolStripSeparator()
-        Me.contextGroupByActivateItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.viContextGroupByActiveItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.groupByButton = New RenlevoControls.DropDownButtonOrangeCustomPopup()
         Me.filterButton = New RenlevoControls.DropDownButtonOrangeCustomPopup()
         Me.Menu_Data_DataEntrySearch = New System.Windows.Forms.ToolStripMenuItem()
@@ -774,8 +624,6 @@ Partial Class GrdFrm
         Me.Context_Edit_DataEntrySearch = New System.Windows.Forms.ToolStripMenuItem()
         Me.Context_Edit_ConditionalSearch = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_File_Separator = New System.Windows.Forms.ToolStripSeparator()
-        Me.viContextFilterActiveItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.viContextHideFilteredRowsItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.separatorTopPanel = New RenlevoControls.PanelNC()
         Me.menuBarPanel = New RenlevoControls.PanelNC()
         Me.formulaViewButton = New RenlevoControls.ButtonNC()
@@ -805,10 +653,6 @@ Partial Class GrdFrm
         Me.Context_Formula_Paste = New System.Windows.Forms.ToolStripMenuItem()
         Me.Context_Formula_Separator1 = New System.Windows.Forms.ToolStripSeparator()
         Me.Context_Formula_Undo = New System.Windows.Forms.ToolStripMenuItem()
-        Me.formulaRedoItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.formulaSeparator2 = New System.Windows.Forms.ToolStripSeparator()
-        Me.formulaExpandItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.formulaCollapseItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.windowMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Window_PASSHome = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Window_Output = New System.Windows.Forms.ToolStripMenuItem()
@@ -1219,34 +1063,16 @@ Partial Class GrdFrm
         Me.Menu_File = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_File_OpenExample = New System.Windows.Forms.ToolStripMenuItem()
         Me.openOtherSeparator8 = New System.Windows.Forms.ToolStripSeparator()
-        Me.fileOpenOtherS0Item = New System.Windows.Forms.ToolStripMenuItem()
-        Me.fileOpenOtherS0zItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.fileExportS0Item = New System.Windows.Forms.ToolStripMenuItem()
-        Me.fileExportS0zItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.exportSeparator28 = New System.Windows.Forms.ToolStripSeparator()
-        Me.fileExportAccess97Item = New System.Windows.Forms.ToolStripMenuItem()
-        Me.fileExportExcel97Item = New System.Windows.Forms.ToolStripMenuItem()
-        Me.fileExportExcelItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.exportSeparator52 = New System.Windows.Forms.ToolStripSeparator()
-        Me.fileExportCsvItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.fileExportDelimitedItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.fileExportFixedItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.exportSeparator53 = New System.Windows.Forms.ToolStripSeparator()
-        Me.fileExportOtherItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.editRedoItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.editContextMenu = New System.Windows.Forms.ContextMenuStrip(Me._components)
-        Me.contextEditRedoItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.fpsSplit = New RenlevoControls.SplitContainerNC()
         Me.viEditContextMenu = New System.Windows.Forms.ContextMenuStrip(Me._components)
-        Me.viContextEditItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.viContextRedoItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.fpsViLongSheet = New FarPoint.Win.Spread.SheetView()
-        Me.viContextValueLabelHomeItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.windowSeparator54 = New System.Windows.Forms.ToolStripSeparator()
         Me.helpButton = New RenlevoControls.ButtonOrange()
         Me.newButton = New RenlevoControls.ButtonOrange()
         Me.panel224 = New RenlevoControls.PanelNC()
-        Me.openButton = New RenlevoControls.ButtonOrange()
         Me.lastButton = New RenlevoControls.ButtonOrange()
         Me.saveButton = New RenlevoControls.ButtonOrange()
         Me.navWindowButton = New RenlevoControls.ButtonOrange()
@@ -1272,17 +1098,7 @@ Partial Class GrdFrm
         Me.curvedPanel3 = New RenlevoControls.PanelCurvedNC()
         Me.panel16 = New RenlevoControls.PanelNC()
         Me.panel12 = New RenlevoControls.PanelNC()
-        Me.viewMenu = New System.Windows.Forms.ToolStripMenuItem()
-        Me.viewSeparator1 = New System.Windows.Forms.ToolStripSeparator()
-        Me.fileOptionsItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.optionsSeparator51 = New System.Windows.Forms.ToolStripSeparator()
-        Me.viewVarInfoItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.viewRotateViViewItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.viewSeparator55 = New System.Windows.Forms.ToolStripSeparator()
-        Me.viewToolbarItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.viewBottomBarItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.viewSeparator56 = New System.Windows.Forms.ToolStripSeparator()
-        Me.viewZoomMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.MainMenu = New System.Windows.Forms.MenuStrip()
         Me.Sheet = New FarPoint.Win.Spread.SheetView()
         Me.Spread = New FarPoint.Win.Spread.FpSpread()
@@ -1293,36 +1109,14 @@ Partial Class GrdFrm
         Me.HelpToolTip = New System.Windows.Forms.ToolTip(Me._components)
         Me.ClickMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItemSlotA = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemSlotB = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemSlotC = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemSlotD = New System.Windows.Forms.ToolStripMenuItem()
         Me.SeparatorSlotA = New System.Windows.Forms.ToolStripSeparator()
-        Me.MenuItemSlotE = New System.Windows.Forms.ToolStripMenuItem()
         Me.SeparatorSlotB = New System.Windows.Forms.ToolStripSeparator()
         Me._separator33 = New System.Windows.Forms.ToolStripSeparator()
-        Me._dataBoxCoxMenu = New System.Windows.Forms.ToolStripMenuItem()
-        Me._boxCoxSingleItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me._boxCoxMultiGroupItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me._boxCoxLinRegItem = New System.Windows.Forms.ToolStripMenuItem()
         Me._separator50 = New System.Windows.Forms.ToolStripSeparator()
-        Me._helpVideosItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me._helpVideosDataWindowItem = New System.Windows.Forms.ToolStripMenuItem()
         Me._separator52 = New System.Windows.Forms.ToolStripSeparator()
-        Me._helpVideosGettingStartedItem = New System.Windows.Forms.ToolStripMenuItem()
         Me._separator53 = New System.Windows.Forms.ToolStripSeparator()
-        Me._helpVideosAllItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me._helpGettingStartedWindowItem = New System.Windows.Forms.ToolStripMenuItem()
         Me._helpVideosButton = New RenlevoControls.ButtonOrange()
-        Me._helpVideosRenamingColumnsItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me._helpVideosColumnLabelsItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me._helpVideosDataTypeFormatItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me._helpVideosValueLabelsItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me._helpVideosValueOrderItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me._helpVideosTransformationsItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me._helpVideosFiltersItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me._helpVideosDataFillToolItem = New System.Windows.Forms.ToolStripMenuItem()
         Me._purchaseButton = New RenlevoControls.ButtonOrange()
-        Me._dataContrastsItem = New System.Windows.Forms.ToolStripMenuItem()
         Me._separator79 = New System.Windows.Forms.ToolStripSeparator()
         Me._toolsBoxCoxItem = New System.Windows.Forms.ToolStripMenuItem()
         Me._toolsBoxCoxSingleItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -1336,11 +1130,7 @@ Partial Class GrdFrm
         Me._bottomSpacerPanel = New RenlevoControls.PanelNC()
         Me._panel17 = New RenlevoControls.PanelNC()
         Me._separator143 = New System.Windows.Forms.ToolStripSeparator()
-        Me._viewDescStatItem = New System.Windows.Forms.ToolStripMenuItem()
         Me._descStatOpenCurvedPanel = New RenlevoControls.PanelCurvedNC()
-        Me.MenuItem10 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem11 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem9 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem7 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem8 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem6 = New System.Windows.Forms.ToolStripMenuItem()
@@ -1374,11 +1164,9 @@ Partial Class GrdFrm
         Me.ActionButton = New RenlevoControls.ButtonOrange()
         Me.OrangeButton = New RenlevoControls.ButtonOrange()
         Me.OrangeButtonTwo = New RenlevoControls.ButtonOrange()
-        Me.OrangeButtonThree = New RenlevoControls.ButtonOrange()
         Me.OrangeButtonFour = New RenlevoControls.ButtonOrange()
         Me.OrangeButtonFive = New RenlevoControls.ButtonOrange()
         Me.TransformationsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Umber = New System.Windows.Forms.ToolStripMenuItem()
         Me.OrangeButtonSix = New RenlevoControls.ButtonOrange()
         Me.OrangeButtonTen = New RenlevoControls.ButtonOrange()
         Me.OrangeButtonEleven = New RenlevoControls.ButtonOrange()
@@ -1386,14 +1174,11 @@ Partial Class GrdFrm
         Me.OrangeButtonNine = New RenlevoControls.ButtonOrange()
         Me.DataEntrySearchButton = New RenlevoControls.ButtonOrange()
         Me.PanelMain = New RenlevoControls.PanelNC()
-        Me.MenuItemFive = New System.Windows.Forms.ToolStripMenuItem()
         Me.DropDownPopupSecond = New RenlevoControls.DropDownButtonOrangeCustomPopup()
         Me.DropDownPopupMain = New RenlevoControls.DropDownButtonOrangeCustomPopup()
         Me.Button03 = New RenlevoControls.ButtonNC()
         Me.PanelTop = New RenlevoControls.PanelNC()
-        Me.MenuItemSix = New System.Windows.Forms.ToolStripMenuItem()
         Me.SplitContainer1 = New RenlevoControls.SplitContainerNC()
-        Me.ContextMenuMain = New System.Windows.Forms.ContextMenuStrip(Me._components)
         Me.MenuItemSlot13 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem162 = New System.Windows.Forms.ToolStripMenuItem()
         Me.AddCaseMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -1409,48 +1194,19 @@ Partial Class GrdFrm
         Me.MenuItem153 = New System.Windows.Forms.ToolStripMenuItem()
         Me.SeparatorB = New System.Windows.Forms.ToolStripSeparator()
         Me.PanelCurved = New RenlevoControls.PanelCurvedNC()
-        Me.MenuItemThree = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemFour = New System.Windows.Forms.ToolStripMenuItem()
         Me.HoverButtonSecondary = New RenlevoControls.ButtonNC()
-        Me.VarInfoHoldMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.PanelHeader = New RenlevoControls.PanelNC()
         Me.CurvedPanel = New RenlevoControls.PanelCurvedNC()
         Me.CurvedPanel2 = New RenlevoControls.PanelCurvedNC()
-        Me.MenuItem23 = New System.Windows.Forms.ToolStripMenuItem()
         Me.FirstMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItemB = New System.Windows.Forms.ToolStripMenuItem()
         Me.ContentPanel = New RenlevoControls.PanelNC()
-        Me.MenuItem15 = New System.Windows.Forms.ToolStripMenuItem()
         Me.PanelCurvedAlt = New RenlevoControls.PanelCurvedNC()
         Me.SpacerPanel = New RenlevoControls.PanelNC()
         Me.PanelLegend = New RenlevoControls.PanelNC()
         Me.MenuItemTertiary = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemBlankCellFilter = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemFlag = New System.Windows.Forms.ToolStripMenuItem()
-        Me.SecondaryMenu = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem012 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem02 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem03 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem042 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem05 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem062 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem072 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem08 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem19 = New System.Windows.Forms.ToolStripMenuItem()
         Me.NoteMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.EditNoteMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Raven = New System.Windows.Forms.ToolStripMenuItem()
-        Me.SelectVariablesMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Velvet = New System.Windows.Forms.ToolStripMenuItem()
-        Me.SelectRowsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.SelectColumnsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.SelectNonContigColumnsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.FillSeriesEditMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.AutoRecalculateMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.DefineValueLabelsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.RecodeMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.BatchReplacementMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem182 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem113 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem12 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem133 = New System.Windows.Forms.ToolStripMenuItem()
@@ -1481,53 +1237,12 @@ Partial Class GrdFrm
         Me.MenuItem173 = New System.Windows.Forms.ToolStripMenuItem()
         Me.ClickSubscribedOrangeButton = New RenlevoControls.ButtonOrange()
         Me.Label01 = New RenlevoControls.LabelNC()
-        Me.MenuItemOne = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem18 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.VarInfoContextMenu = New System.Windows.Forms.ContextMenuStrip(Me._components)
-        Me.ContextMenu1 = New System.Windows.Forms.ContextMenuStrip(Me._components)
         Me.Separator04 = New System.Windows.Forms.ToolStripSeparator()
-        Me.MenuItemSlot1 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemSlot2 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem163 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemSlot5 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemSlot8 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemSlot9 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemSlot7 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemSlot6 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemSlot10 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemSlot11 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemSlot3 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemSlot4 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem032 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem06 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem07 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem052 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem04 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem082 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem09 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem01 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem022 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.FileExportToRMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.FileExportSubsetToRMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemTwo = New System.Windows.Forms.ToolStripMenuItem()
-        Me.PurchaseMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SuspendLayout()
-        '
-        'dataVariableInfoGroupOrderItem
-        '
-        Me.dataVariableInfoGroupOrderItem.Name = "dataVariableInfoGroupOrderItem"
         '
         'Menu_Data_VariableInfo_Transformation
         '
         Me.Menu_Data_VariableInfo_Transformation.Name = "Menu_Data_VariableInfo_Transformation"
-        '
-        'dataVariableInfoNoteItem
-        '
-        Me.dataVariableInfoNoteItem.Name = "dataVariableInfoNoteItem"
-        '
-        'dataVariableInfoFilterItem
-        '
-        Me.dataVariableInfoFilterItem.Name = "dataVariableInfoFilterItem"
         '
         'Menu_Data_Font
         '
@@ -1537,27 +1252,6 @@ Partial Class GrdFrm
         '
         Me._MnuData_5.Name = "_MnuData_5"
         '
-        'dataFilterEditItem
-        '
-        Me.dataFilterEditItem.Name = "dataFilterEditItem"
-        '
-        'dataSeparator61
-        '
-        Me.dataSeparator61.Name = "dataSeparator61"
-        '
-        'dataFilterActivateItem
-        '
-        Me.dataFilterActivateItem.Name = "dataFilterActivateItem"
-        '
-        'dataFilterHideRowsItem
-        '
-        Me.dataFilterHideRowsItem.Name = "dataFilterHideRowsItem"
-        '
-        'dataTransformationsMenu
-        '
-        Me.dataTransformationsMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.dataTransformationsRecodeEditItem, Me.dataTransformationsAutoRecalcItem})
-        Me.dataTransformationsMenu.Name = "dataTransformationsMenu"
-        '
         'Menu_Data_Transformations_Edit
         '
         Me.Menu_Data_Transformations_Edit.Name = "Menu_Data_Transformations_Edit"
@@ -1566,47 +1260,17 @@ Partial Class GrdFrm
         '
         Me.Menu_Data_Transformations_IfThenEdit.Name = "Menu_Data_Transformations_IfThenEdit"
         '
-        'dataTransformationsRecodeEditItem
-        '
-        Me.dataTransformationsRecodeEditItem.Name = "dataTransformationsRecodeEditItem"
-        '
-        'dataSeparator60
-        '
-        Me.dataSeparator60.Name = "dataSeparator60"
-        '
-        'dataTransformationsAutoRecalcItem
-        '
-        Me.dataTransformationsAutoRecalcItem.Name = "dataTransformationsAutoRecalcItem"
-        '
         'Menu_Data_Transformations_RecalcAll
         '
         Me.Menu_Data_Transformations_RecalcAll.Name = "Menu_Data_Transformations_RecalcAll"
         '
-        'dataValueLabelsMenu
-        '
-        Me.dataValueLabelsMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.dataValueLabelsListManagerItem})
-        Me.dataValueLabelsMenu.Name = "dataValueLabelsMenu"
-        '
-        'dataValueLabelsListManagerItem
-        '
-        Me.dataValueLabelsListManagerItem.Name = "dataValueLabelsListManagerItem"
-        '
         'Menu_Data_Sort
         '
-        Me.Menu_Data_Sort.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Data_SortMySheet})
         Me.Menu_Data_Sort.Name = "Menu_Data_Sort"
         '
         'Menu_Data_Fill
         '
         Me.Menu_Data_Fill.Name = "Menu_Data_Fill"
-        '
-        'dataStackItem
-        '
-        Me.dataStackItem.Name = "dataStackItem"
-        '
-        'dataUnstackItem
-        '
-        Me.dataUnstackItem.Name = "dataUnstackItem"
         '
         '_MnuData_12
         '
@@ -1619,10 +1283,6 @@ Partial Class GrdFrm
         'ToolStripSeparator7
         '
         Me.ToolStripSeparator7.Name = "ToolStripSeparator7"
-        '
-        'fileDescriptionItem
-        '
-        Me.fileDescriptionItem.Name = "fileDescriptionItem"
         '
         'separator47
         '
@@ -1647,10 +1307,6 @@ Partial Class GrdFrm
         'Menu_Edit_Delete
         '
         Me.Menu_Edit_Delete.Name = "Menu_Edit_Delete"
-        '
-        'editAddRowsColsItem
-        '
-        Me.editAddRowsColsItem.Name = "editAddRowsColsItem"
         '
         'Menu_Edit_RowsCols
         '
@@ -1684,35 +1340,9 @@ Partial Class GrdFrm
         '
         Me.separator45.Name = "separator45"
         '
-        'contextAddRowsColsItem
-        '
-        Me.contextAddRowsColsItem.Name = "contextAddRowsColsItem"
-        '
-        'contextFilterMenu
-        '
-        Me.contextFilterMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.contextFilterEditItem, Me.contextFilterActivateItem, Me.contextFilterHideRowsItem})
-        Me.contextFilterMenu.Name = "contextFilterMenu"
-        '
-        'contextFilterEditItem
-        '
-        Me.contextFilterEditItem.Name = "contextFilterEditItem"
-        '
         'separator2
         '
         Me.separator2.Name = "separator2"
-        '
-        'contextFilterActivateItem
-        '
-        Me.contextFilterActivateItem.Name = "contextFilterActivateItem"
-        '
-        'contextFilterHideRowsItem
-        '
-        Me.contextFilterHideRowsItem.Name = "contextFilterHideRowsItem"
-        '
-        'contextTransformationsMenu
-        '
-        Me.contextTransformationsMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.contextTransformationsRecodeEditItem, Me.contextTransformationsAutoRecalcItem})
-        Me.contextTransformationsMenu.Name = "contextTransformationsMenu"
         '
         'Context_Edit_Transformations_Edit
         '
@@ -1722,41 +1352,21 @@ Partial Class GrdFrm
         '
         Me.Context_Edit_Transformations_IfThenEdit.Name = "Context_Edit_Transformations_IfThenEdit"
         '
-        'contextTransformationsRecodeEditItem
-        '
-        Me.contextTransformationsRecodeEditItem.Name = "contextTransformationsRecodeEditItem"
-        '
         'separator18
         '
         Me.separator18.Name = "separator18"
-        '
-        'contextTransformationsAutoRecalcItem
-        '
-        Me.contextTransformationsAutoRecalcItem.Name = "contextTransformationsAutoRecalcItem"
         '
         'Context_Edit_Transformations_RecalcAll
         '
         Me.Context_Edit_Transformations_RecalcAll.Name = "Context_Edit_Transformations_RecalcAll"
         '
-        'fileExportAccessItem
-        '
-        Me.fileExportAccessItem.Name = "fileExportAccessItem"
-        '
         'separator19
         '
         Me.separator19.Name = "separator19"
         '
-        'fileExportSubsetAccessItem
-        '
-        Me.fileExportSubsetAccessItem.Name = "fileExportSubsetAccessItem"
-        '
         'separator20
         '
         Me.separator20.Name = "separator20"
-        '
-        'viewShowValueLabelsItem
-        '
-        Me.viewShowValueLabelsItem.Name = "viewShowValueLabelsItem"
         '
         'Menu_File_New
         '
@@ -1764,7 +1374,6 @@ Partial Class GrdFrm
         '
         'Menu_File_Open
         '
-        Me.Menu_File_Open.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_Open_SavedSessions})
         Me.Menu_File_Open.Name = "Menu_File_Open"
         '
         'Menu_File_Save
@@ -1787,53 +1396,17 @@ Partial Class GrdFrm
         '
         Me.CurrentButton.Name = "CurrentButton"
         '
-        'fileExportSubsetS0Item
-        '
-        Me.fileExportSubsetS0Item.Name = "fileExportSubsetS0Item"
-        '
-        'fileExportSubsetS0zItem
-        '
-        Me.fileExportSubsetS0zItem.Name = "fileExportSubsetS0zItem"
-        '
         'exportSubsetSeparator15
         '
         Me.exportSubsetSeparator15.Name = "exportSubsetSeparator15"
-        '
-        'fileExportSubsetAccess97Item
-        '
-        Me.fileExportSubsetAccess97Item.Name = "fileExportSubsetAccess97Item"
-        '
-        'fileExportSubsetExcel97Item
-        '
-        Me.fileExportSubsetExcel97Item.Name = "fileExportSubsetExcel97Item"
-        '
-        'fileExportSubsetExcelItem
-        '
-        Me.fileExportSubsetExcelItem.Name = "fileExportSubsetExcelItem"
         '
         'exportSubsetSeparator16
         '
         Me.exportSubsetSeparator16.Name = "exportSubsetSeparator16"
         '
-        'fileExportSubsetCsvItem
-        '
-        Me.fileExportSubsetCsvItem.Name = "fileExportSubsetCsvItem"
-        '
-        'fileExportSubsetDelimitedItem
-        '
-        Me.fileExportSubsetDelimitedItem.Name = "fileExportSubsetDelimitedItem"
-        '
-        'fileExportSubsetFixedItem
-        '
-        Me.fileExportSubsetFixedItem.Name = "fileExportSubsetFixedItem"
-        '
         'exportSubsetSeparator17
         '
         Me.exportSubsetSeparator17.Name = "exportSubsetSeparator17"
-        '
-        'fileExportSubsetOtherItem
-        '
-        Me.fileExportSubsetOtherItem.Name = "fileExportSubsetOtherItem"
         '
         'exportSubsetSeparator67
         '
@@ -1920,10 +1493,6 @@ Partial Class GrdFrm
         '
         Me.Menu_Tools_Data.Name = "Menu_Tools_Data"
         '
-        'helpUpdaterItem
-        '
-        Me.helpUpdaterItem.Name = "helpUpdaterItem"
-        '
         'Context_Edit_VarInfo_Name
         '
         Me.Context_Edit_VarInfo_Name.Name = "Context_Edit_VarInfo_Name"
@@ -1944,21 +1513,9 @@ Partial Class GrdFrm
         '
         Me.Context_Edit_VarInfo_ValueLabels.Name = "Context_Edit_VarInfo_ValueLabels"
         '
-        'contextVarInfoValueOrderItem
-        '
-        Me.contextVarInfoValueOrderItem.Name = "contextVarInfoValueOrderItem"
-        '
         'Context_Edit_VarInfo_Transformation
         '
         Me.Context_Edit_VarInfo_Transformation.Name = "Context_Edit_VarInfo_Transformation"
-        '
-        'contextVarInfoNoteItem
-        '
-        Me.contextVarInfoNoteItem.Name = "contextVarInfoNoteItem"
-        '
-        'contextVarInfoFilterItem
-        '
-        Me.contextVarInfoFilterItem.Name = "contextVarInfoFilterItem"
         '
         'Context_Edit_Sort
         '
@@ -1979,27 +1536,6 @@ Partial Class GrdFrm
         'toolsSeparator46
         '
         Me.toolsSeparator46.Name = "toolsSeparator46"
-        '
-        'viContextRenameItem
-        '
-        Me.viContextRenameItem.Name = "viContextRenameItem"
-        '
-        'contextRenameItem
-        '
-        Me.contextRenameItem.Name = "contextRenameItem"
-        '
-        'fileRecentMenu
-        '
-        Me.fileRecentMenu.Name = "fileRecentMenu"
-        '
-        'dataMenu
-        '
-        Me.dataMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.dataVariableInfoGroupOrderItem, Me.dataVariableInfoNoteItem, Me.dataVariableInfoFilterItem, Me.dataSeparator61, Me.dataTransformationsMenu, Me.dataSeparator60, Me.dataValueLabelsMenu, Me.dataStackItem, Me.dataUnstackItem, Me.dataRenameItem, Me.dataMatchingMenu, Me.dataMatchSeparator49, Me.dataClusterRandMenu, Me.dataRandomSamplingMenu, Me.dataVariableInfoGroupByItem, Me.dataGroupByMenu, Me.dataFilterMenu})
-        Me.dataMenu.Name = "dataMenu"
-        '
-        'dataRenameItem
-        '
-        Me.dataRenameItem.Name = "dataRenameItem"
         '
         'Menu_Data_VariableInfo
         '
@@ -2026,45 +1562,9 @@ Partial Class GrdFrm
         '
         Me.Menu_Data_VariableInfo_ValueLabel.Name = "Menu_Data_VariableInfo_ValueLabel"
         '
-        'viewZoom40Item
-        '
-        Me.viewZoom40Item.Name = "viewZoom40Item"
-        '
-        'viewZoom50Item
-        '
-        Me.viewZoom50Item.Name = "viewZoom50Item"
-        '
-        'viewZoom75Item
-        '
-        Me.viewZoom75Item.Name = "viewZoom75Item"
-        '
-        'viewZoom100Item
-        '
-        Me.viewZoom100Item.Name = "viewZoom100Item"
-        '
-        'viewZoom125Item
-        '
-        Me.viewZoom125Item.Name = "viewZoom125Item"
-        '
-        'viewZoom150Item
-        '
-        Me.viewZoom150Item.Name = "viewZoom150Item"
-        '
-        'viewZoom200Item
-        '
-        Me.viewZoom200Item.Name = "viewZoom200Item"
-        '
-        'viewZoom300Item
-        '
-        Me.viewZoom300Item.Name = "viewZoom300Item"
-        '
-        'viewZoom400Item
-        '
-        Me.viewZoom400Item.Name = "viewZoom400Item"
-        '
         'Menu_Help
         '
-        Me.Menu_Help.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.helpUpdaterItem, Me.Menu_Help_SpreadsheetHelp, Me.Menu_Help_MoreHelp, Me.helpSeparator51, Me.Menu_Help_LicenseKey, Me.Menu_Help_Citation, Me.helpContactUsItem, Me.helpSeparator11, Me.Menu_Help_Support, Me.Menu_Help_Updates, Me.Menu_Help_PurchaseInfo, Me.helpSeparator12, Me.Menu_Help_About, Me.helpSeparator57, Me.helpSeparator58, Me.helpImportItem, Me.helpExportItem, Me.helpTransformationsItem, Me.helpFiltersItem, Me.helpSeparator59, Me.Menu_Help_Databases, Me.Menu_Help_ContactUs, Me.Menu_Help_HelpUpdater, Me.Menu_Help_DemoVideo, Me.Menu_Help_FeaturesVideo, Me.Menu_Help_Videos_DataWindow, Me.Menu_Help_Videos_GettingStarted, Me.Menu_Help_Videos_AllVideos, Me.Menu_Help_GettingStartedWindow, Me.Menu_Help_Videos_RenamingColumns, Me.Menu_Help_Videos_ColumnLabels, Me.Menu_Help_Videos_DataTypeFormat, Me.Menu_Help_Videos_ValueLabels, Me.Menu_Help_Videos_ValueOrder, Me.Menu_Help_Videos_Transformations, Me.Menu_Help_Videos_Filters, Me.Menu_Help_Videos_DataFillTool, Me._helpVideosItem, Me._helpVideosDataWindowItem, Me._helpVideosGettingStartedItem, Me._helpVideosAllItem, Me._helpGettingStartedWindowItem, Me._helpVideosRenamingColumnsItem, Me._helpVideosColumnLabelsItem, Me._helpVideosDataTypeFormatItem, Me._helpVideosValueLabelsItem, Me._helpVideosValueOrderItem, Me._helpVideosTransformationsItem, Me._helpVideosFiltersItem, Me._helpVideosDataFillToolItem, Me.Menu_Help_SeeExamples})
+        Me.Menu_Help.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Help_SpreadsheetHelp, Me.Menu_Help_MoreHelp, Me.helpSeparator51, Me.Menu_Help_LicenseKey, Me.Menu_Help_Citation, Me.helpSeparator11, Me.Menu_Help_Support, Me.Menu_Help_Updates, Me.Menu_Help_PurchaseInfo, Me.helpSeparator12, Me.Menu_Help_About, Me.helpSeparator57, Me.helpSeparator58, Me.helpSeparator59, Me.Menu_Help_Databases, Me.Menu_Help_ContactUs, Me.Menu_Help_HelpUpdater, Me.Menu_Help_DemoVideo, Me.Menu_Help_FeaturesVideo, Me.Menu_Help_Videos_DataWindow, Me.Menu_Help_Videos_GettingStarted, Me.Menu_Help_Videos_AllVideos, Me.Menu_Help_GettingStartedWindow, Me.Menu_Help_Videos_RenamingColumns, Me.Menu_Help_Videos_ColumnLabels, Me.Menu_Help_Videos_DataTypeFormat, Me.Menu_Help_Videos_ValueLabels, Me.Menu_Help_Videos_ValueOrder, Me.Menu_Help_Videos_Transformations, Me.Menu_Help_Videos_Filters, Me.Menu_Help_Videos_DataFillTool, Me.Menu_Help_SeeExamples})
         Me.Menu_Help.Name = "Menu_Help"
         '
         'Menu_Help_SpreadsheetHelp
@@ -2095,10 +1595,6 @@ Partial Class GrdFrm
         'Menu_Help_Citation
         '
         Me.Menu_Help_Citation.Name = "Menu_Help_Citation"
-        '
-        'helpContactUsItem
-        '
-        Me.helpContactUsItem.Name = "helpContactUsItem"
         '
         'helpSeparator11
         '
@@ -2132,22 +1628,6 @@ Partial Class GrdFrm
         '
         Me.helpSeparator58.Name = "helpSeparator58"
         '
-        'helpImportItem
-        '
-        Me.helpImportItem.Name = "helpImportItem"
-        '
-        'helpExportItem
-        '
-        Me.helpExportItem.Name = "helpExportItem"
-        '
-        'helpTransformationsItem
-        '
-        Me.helpTransformationsItem.Name = "helpTransformationsItem"
-        '
-        'helpFiltersItem
-        '
-        Me.helpFiltersItem.Name = "helpFiltersItem"
-        '
         'helpSeparator59
         '
         Me.helpSeparator59.Name = "helpSeparator59"
@@ -2164,14 +1644,6 @@ Partial Class GrdFrm
         'Menu_Tools_Macros_Play
         '
         Me.Menu_Tools_Macros_Play.Name = "Menu_Tools_Macros_Play"
-        '
-        'viewFormulaBarItem
-        '
-        Me.viewFormulaBarItem.Name = "viewFormulaBarItem"
-        '
-        'viewSeparator50
-        '
-        Me.viewSeparator50.Name = "viewSeparator50"
         '
         'layoutPanel
         '
@@ -2249,18 +1721,9 @@ Partial Class GrdFrm
         '
         Me.panel26.Name = "panel26"
         '
-        'fileSaveSubsetItem
-        '
-        Me.fileSaveSubsetItem.Name = "fileSaveSubsetItem"
-        '
         'fileSeparator62
         '
         Me.fileSeparator62.Name = "fileSeparator62"
-        '
-        'fileExportSubsetMenu
-        '
-        Me.fileExportSubsetMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.fileExportSubsetAccessItem, Me.fileExportSubsetS0Item, Me.fileExportSubsetS0zItem, Me.fileExportSubsetAccess97Item, Me.fileExportSubsetExcel97Item, Me.fileExportSubsetExcelItem, Me.fileExportSubsetCsvItem, Me.fileExportSubsetDelimitedItem, Me.fileExportSubsetFixedItem, Me.fileExportSubsetOtherItem})
-        Me.fileExportSubsetMenu.Name = "fileExportSubsetMenu"
         '
         'descStatCloseButton
         '
@@ -2298,10 +1761,6 @@ Partial Class GrdFrm
         '
         Me.Context_FPSDS_Undo.Name = "Context_FPSDS_Undo"
         '
-        'fpsDsRedoItem
-        '
-        Me.fpsDsRedoItem.Name = "fpsDsRedoItem"
-        '
         'ToolStripSeparator146
         '
         Me.ToolStripSeparator146.Name = "ToolStripSeparator146"
@@ -2313,10 +1772,6 @@ Partial Class GrdFrm
         'separator148
         '
         Me.separator148.Name = "separator148"
-        '
-        'fpsDsRenameItem
-        '
-        Me.fpsDsRenameItem.Name = "fpsDsRenameItem"
         '
         'Context_FPSDS_CopyAll
         '
@@ -2370,25 +1825,9 @@ Partial Class GrdFrm
         '
         Me.separator151.Name = "separator151"
         '
-        'viContextHideTableItem
-        '
-        Me.viContextHideTableItem.Name = "viContextHideTableItem"
-        '
         'separator150
         '
         Me.separator150.Name = "separator150"
-        '
-        'fpsDsChooseStatisticsItem
-        '
-        Me.fpsDsChooseStatisticsItem.Name = "fpsDsChooseStatisticsItem"
-        '
-        'fpsDsHideTableItem
-        '
-        Me.fpsDsHideTableItem.Name = "fpsDsHideTableItem"
-        '
-        'fpsDsFormatItem
-        '
-        Me.fpsDsFormatItem.Name = "fpsDsFormatItem"
         '
         'separator152
         '
@@ -2422,10 +1861,6 @@ Partial Class GrdFrm
         '
         Me.separator144.Name = "separator144"
         '
-        'dataMatchingMenu
-        '
-        Me.dataMatchingMenu.Name = "dataMatchingMenu"
-        '
         'P_297_DataMatchOptimal_1
         '
         Me.P_297_DataMatchOptimal_1.Name = "P_297_DataMatchOptimal_1"
@@ -2433,10 +1868,6 @@ Partial Class GrdFrm
         'P_299_DataMatchGreedy_1
         '
         Me.P_299_DataMatchGreedy_1.Name = "P_299_DataMatchGreedy_1"
-        '
-        'dataMatchSeparator49
-        '
-        Me.dataMatchSeparator49.Name = "dataMatchSeparator49"
         '
         'P_287_DataSim_1
         '
@@ -2461,10 +1892,6 @@ Partial Class GrdFrm
         'descStatSumList1Item
         '
         Me.descStatSumList1Item.Name = "descStatSumList1Item"
-        '
-        'dataClusterRandMenu
-        '
-        Me.dataClusterRandMenu.Name = "dataClusterRandMenu"
         '
         'clustMeans1Item
         '
@@ -2558,10 +1985,6 @@ Partial Class GrdFrm
         '
         Me.ToolStripSeparator135.Name = "ToolStripSeparator135"
         '
-        'dataRandomSamplingMenu
-        '
-        Me.dataRandomSamplingMenu.Name = "dataRandomSamplingMenu"
-        '
         'srs1Item
         '
         Me.srs1Item.Name = "srs1Item"
@@ -2622,60 +2045,17 @@ Partial Class GrdFrm
         '
         Me.separator165.Name = "separator165"
         '
-        'dataVariableInfoGroupByItem
-        '
-        Me.dataVariableInfoGroupByItem.Name = "dataVariableInfoGroupByItem"
-        '
-        'contextEditVarInfoGroupByItem
-        '
-        Me.contextEditVarInfoGroupByItem.Name = "contextEditVarInfoGroupByItem"
-        '
-        'dataGroupByMenu
-        '
-        Me.dataGroupByMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.dataGroupByEditItem, Me.dataGroupByActivateItem})
-        Me.dataGroupByMenu.Name = "dataGroupByMenu"
-        '
-        'dataGroupByEditItem
-        '
-        Me.dataGroupByEditItem.Name = "dataGroupByEditItem"
-        '
         'separator170
         '
         Me.separator170.Name = "separator170"
-        '
-        'dataGroupByActivateItem
-        '
-        Me.dataGroupByActivateItem.Name = "dataGroupByActivateItem"
-        '
-        'dataFilterMenu
-        '
-        Me.dataFilterMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.dataFilterEditItem, Me.dataFilterActivateItem, Me.dataFilterHideRowsItem})
-        Me.dataFilterMenu.Name = "dataFilterMenu"
         '
         'statusGroupByButton
         '
         Me.statusGroupByButton.Name = "statusGroupByButton"
         '
-        'contextGroupByMenu
-        '
-        Me.contextGroupByMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.contextGroupByEditItem, Me.contextGroupByActivateItem})
-        Me.contextGroupByMenu.Name = "contextGroupByMenu"
-        '
-        'contextGroupByEditItem
-        '
-        Me.contextGroupByEditItem.Name = "contextGroupByEditItem"
-        '
         'separator171
         '
         Me.separator171.Name = "separator171"
-        '
-        'contextGroupByActivateItem
-        '
-        Me.contextGroupByActivateItem.Name = "contextGroupByActivateItem"
-        '
-        'viContextGroupByActiveItem
-        '
-        Me.viContextGroupByActiveItem.Name = "viContextGroupByActiveItem"
         '
         'groupByButton
         '
@@ -2703,7 +2083,6 @@ Partial Class GrdFrm
         '
         'Menu_Edit_Paste
         '
-        Me.Menu_Edit_Paste.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Edit_Paste_PasteSpecial})
         Me.Menu_Edit_Paste.Name = "Menu_Edit_Paste"
         '
         'Menu_Edit_PasteRotated
@@ -2817,14 +2196,6 @@ Partial Class GrdFrm
         'Menu_File_Separator
         '
         Me.Menu_File_Separator.Name = "Menu_File_Separator"
-        '
-        'viContextFilterActiveItem
-        '
-        Me.viContextFilterActiveItem.Name = "viContextFilterActiveItem"
-        '
-        'viContextHideFilteredRowsItem
-        '
-        Me.viContextHideFilteredRowsItem.Name = "viContextHideFilteredRowsItem"
         '
         'separatorTopPanel
         '
@@ -2942,22 +2313,6 @@ Partial Class GrdFrm
         '
         Me.Context_Formula_Undo.Name = "Context_Formula_Undo"
         '
-        'formulaRedoItem
-        '
-        Me.formulaRedoItem.Name = "formulaRedoItem"
-        '
-        'formulaSeparator2
-        '
-        Me.formulaSeparator2.Name = "formulaSeparator2"
-        '
-        'formulaExpandItem
-        '
-        Me.formulaExpandItem.Name = "formulaExpandItem"
-        '
-        'formulaCollapseItem
-        '
-        Me.formulaCollapseItem.Name = "formulaCollapseItem"
-        '
         'windowMenu
         '
         Me.windowMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.windowSeparator54})
@@ -3021,7 +2376,6 @@ Partial Class GrdFrm
         '
         'Menu_File_SaveAs
         '
-        Me.Menu_File_SaveAs.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_SaveAs_ExistingSession})
         Me.Menu_File_SaveAs.Name = "Menu_File_SaveAs"
         '
         'Menu_File_Export
@@ -3067,7 +2421,7 @@ Partial Class GrdFrm
         '
         'Menu_Edit
         '
-        Me.Menu_Edit.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me._MnuEdit_11, Me.Menu_Edit_Insert, Me.Menu_Edit_Delete, Me.editAddRowsColsItem, Me.Menu_Edit_RowsCols, Me.Menu_Edit_ResizeRC_Defaults, Me.Menu_Edit_ResizeRC_DataTitles, Me.Menu_Edit_ResizeRC_Data, Me.Menu_Edit_CopyAll, Me.Menu_Edit_CopyAllWithFilter, Me.Menu_Edit_Undo, Me.Menu_Edit_Cut, Me.Menu_Edit_Copy, Me.Menu_Edit_Paste, Me.Menu_Edit_PasteRotated, Me.Menu_Edit_Clear, Me.Menu_Edit_Find, Me.Menu_Edit_Replace, Me.Menu_Edit_CopyWithFilter, Me.Menu_Edit_ConditionalSearch, Me.Menu_Edit_Redo, Me._MnuEdit_1, Me._MnuEdit_14, Me.Menu_Edit_AddRowsCols, Me.editRedoItem})
+        Me.Menu_Edit.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me._MnuEdit_11, Me.Menu_Edit_Insert, Me.Menu_Edit_Delete, Me.Menu_Edit_RowsCols, Me.Menu_Edit_ResizeRC_Defaults, Me.Menu_Edit_ResizeRC_DataTitles, Me.Menu_Edit_ResizeRC_Data, Me.Menu_Edit_CopyAll, Me.Menu_Edit_CopyAllWithFilter, Me.Menu_Edit_Undo, Me.Menu_Edit_Cut, Me.Menu_Edit_Copy, Me.Menu_Edit_Paste, Me.Menu_Edit_Paste_PasteSpecial, Me.Menu_Edit_PasteRotated, Me.Menu_Edit_Clear, Me.Menu_Edit_Find, Me.Menu_Edit_Replace, Me.Menu_Edit_CopyWithFilter, Me.Menu_Edit_ConditionalSearch, Me.Menu_Edit_Redo, Me._MnuEdit_1, Me._MnuEdit_14, Me.Menu_Edit_AddRowsCols})
         Me.Menu_Edit.Name = "Menu_Edit"
         '
         'Menu_Help_Databases
@@ -3197,7 +2551,7 @@ Partial Class GrdFrm
         '
         'Context_Edit
         '
-        Me.Context_Edit.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Context_Edit_Insert, Me.Context_Edit_Delete, Me.contextAddRowsColsItem, Me.contextFilterMenu, Me.contextTransformationsMenu, Me.contextVarInfoValueOrderItem, Me.contextVarInfoNoteItem, Me.contextVarInfoFilterItem, Me.Context_Edit_Sort, Me.Context_Edit_Fill, Me.contextRenameItem, Me.Context_Edit_CopyAll, Me.Context_Edit_CopyAllWithFilter, Me.contextEditVarInfoGroupByItem, Me.contextGroupByMenu, Me.Context_Edit_Undo, Me.Context_Edit_Cut, Me.Context_Edit_Copy, Me.Context_Edit_Paste, Me.Context_Edit_PasteRotated, Me.Context_Edit_Clear, Me.Context_Edit_Find, Me.Context_Edit_Replace, Me.Context_Edit_Font, Me.Context_Edit_ResizeRC_Defaults, Me.Context_Edit_ResizeRC_DataTitles, Me.Context_Edit_ResizeRC_Data, Me.Context_Edit_CopyWithFilter, Me.Context_Edit_DataEntrySearch, Me.Context_Edit_ConditionalSearch, Me.Context_Edit_Redo, Me.Context_Edit_VarInfo, Me.Context_Edit_RowsCols, Me.Context_Edit_Rename, Me.Context_Edit_AddRowsCols, Me.Context_Edit_Filter, Me.Context_Edit_Transformations, Me.Context_Edit_GroupBy, Me.contextEditRedoItem})
+        Me.Context_Edit.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Context_Edit_Insert, Me.Context_Edit_Delete, Me.Context_Edit_Sort, Me.Context_Edit_Fill, Me.Context_Edit_CopyAll, Me.Context_Edit_CopyAllWithFilter, Me.Context_Edit_Undo, Me.Context_Edit_Cut, Me.Context_Edit_Copy, Me.Context_Edit_Paste, Me.Context_Edit_PasteRotated, Me.Context_Edit_Clear, Me.Context_Edit_Find, Me.Context_Edit_Replace, Me.Context_Edit_Font, Me.Context_Edit_ResizeRC_Defaults, Me.Context_Edit_ResizeRC_DataTitles, Me.Context_Edit_ResizeRC_Data, Me.Context_Edit_CopyWithFilter, Me.Context_Edit_DataEntrySearch, Me.Context_Edit_ConditionalSearch, Me.Context_Edit_Redo, Me.Context_Edit_VarInfo, Me.Context_Edit_RowsCols, Me.Context_Edit_Rename, Me.Context_Edit_AddRowsCols, Me.Context_Edit_Filter, Me.Context_Edit_Transformations, Me.Context_Edit_GroupBy})
         Me.Context_Edit.Name = "Context_Edit"
         '
         'Context_Edit_Redo
@@ -3231,6 +2585,7 @@ Partial Class GrdFrm
         '
         'FormulaTextBox
         '
+        Me.FormulaTextBox.ContextMenuStrip = Me.Context_FormulaBox
         Me.FormulaTextBox.Name = "FormulaTextBox"
         '
         'SC_FPS
@@ -3239,7 +2594,7 @@ Partial Class GrdFrm
         '
         'Context_EditVI
         '
-        Me.Context_EditVI.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.viContextRenameItem, Me.Context_EditVI_CopyAll, Me.Context_EditVI_Insert, Me.Context_EditVI_Delete, Me.viContextHideTableItem, Me.viContextGroupByActiveItem, Me.Context_EditVI_Undo, Me.Context_EditVI_Cut, Me.Context_EditVI_Copy, Me.Context_EditVI_Paste, Me.Context_EditVI_PasteRotated, Me.Context_EditVI_Clear, Me.viContextFilterActiveItem, Me.viContextHideFilteredRowsItem, Me.Context_EditVI_Edit, Me.Context_EditVI_Redo, Me.Context_EditVI_ValueLabelHome, Me.Context_EditVI_FilterActive, Me.Context_EditVI_HideFilteredRows, Me.Context_EditVI_Rename, Me.Context_EditVI_HideTable, Me.Context_EditVI_GroupByActive, Me.viContextEditItem, Me.viContextRedoItem, Me.viContextValueLabelHomeItem})
+        Me.Context_EditVI.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Context_EditVI_CopyAll, Me.Context_EditVI_Insert, Me.Context_EditVI_Delete, Me.Context_EditVI_Undo, Me.Context_EditVI_Cut, Me.Context_EditVI_Copy, Me.Context_EditVI_Paste, Me.Context_EditVI_PasteRotated, Me.Context_EditVI_Clear, Me.Context_EditVI_Edit, Me.Context_EditVI_Redo, Me.Context_EditVI_ValueLabelHome, Me.Context_EditVI_FilterActive, Me.Context_EditVI_HideFilteredRows, Me.Context_EditVI_Rename, Me.Context_EditVI_HideTable, Me.Context_EditVI_GroupByActive})
         Me.Context_EditVI.Name = "Context_EditVI"
         '
         'Context_EditVI_Edit
@@ -3352,7 +2707,7 @@ Partial Class GrdFrm
         '
         'Context_FormulaBox
         '
-        Me.Context_FormulaBox.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Context_Formula_Cut, Me.Context_Formula_Copy, Me.Context_Formula_Paste, Me.Context_Formula_Separator1, Me.Context_Formula_Undo, Me.formulaRedoItem, Me.formulaSeparator2, Me.formulaExpandItem, Me.formulaCollapseItem, Me.Context_Formula_Redo, Me.Context_Formula_Separator2, Me.Context_Formula_Expand, Me.Context_Formula_Collapse})
+        Me.Context_FormulaBox.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Context_Formula_Cut, Me.Context_Formula_Copy, Me.Context_Formula_Paste, Me.Context_Formula_Separator1, Me.Context_Formula_Undo, Me.Context_Formula_Redo, Me.Context_Formula_Separator2, Me.Context_Formula_Expand, Me.Context_Formula_Collapse})
         Me.Context_FormulaBox.Name = "Context_FormulaBox"
         '
         'Context_Formula_Redo
@@ -3547,7 +2902,7 @@ Partial Class GrdFrm
         '
         'Menu_View
         '
-        Me.Menu_View.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_View_VarInfo, Me.Menu_View_RotateVIView, Me.Menu_View_Toolbar, Me.Menu_View_BottomBar, Me.Menu_View_Zoom, Me.Menu_View_Zoom_40, Me.Menu_View_Zoom_50, Me.Menu_View_Zoom_75, Me.Menu_View_Zoom_100, Me.Menu_View_Zoom_125, Me.Menu_View_Zoom_150, Me.Menu_View_Zoom_200, Me.Menu_View_Zoom_300, Me.Menu_View_Zoom_400, Me.Menu_View_FormulaBar, Me.Menu_View_ShowValueLabels, Me.Menu_View_DescStat, Me.viewMenu, Me._viewDescStatItem})
+        Me.Menu_View.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_View_VarInfo, Me.Menu_View_RotateVIView, Me.Menu_View_Toolbar, Me.Menu_View_BottomBar, Me.Menu_View_Zoom, Me.Menu_View_FormulaBar, Me.Menu_View_ShowValueLabels, Me.Menu_View_DescStat})
         Me.Menu_View.Name = "Menu_View"
         '
         'ToolStripMenuItem1
@@ -3588,6 +2943,7 @@ Partial Class GrdFrm
         '
         'Menu_View_Zoom
         '
+        Me.Menu_View_Zoom.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_View_Zoom_40, Me.Menu_View_Zoom_50, Me.Menu_View_Zoom_75, Me.Menu_View_Zoom_100, Me.Menu_View_Zoom_125, Me.Menu_View_Zoom_150, Me.Menu_View_Zoom_200, Me.Menu_View_Zoom_300, Me.Menu_View_Zoom_400})
         Me.Menu_View_Zoom.Name = "Menu_View_Zoom"
         '
         'Menu_View_Zoom_40
@@ -3893,7 +3249,7 @@ Partial Class GrdFrm
         '
         'Menu_Data
         '
-        Me.Menu_Data.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Data_Font, Me._MnuData_5, Me.Menu_Data_Sort, Me.Menu_Data_Fill, Me._MnuData_12, Me.dataMenu, Me.Menu_Data_VariableInfo, Me._MnuData_10, Me.Menu_Data_DataEntrySearch, Me.Menu_Data_Rename, Me.Menu_Data_Transformations, Me.Menu_Data_ValueLabels, Me.Menu_Data_Stack, Me.Menu_Data_Unstack, Me.Menu_Data_BoxCoxTransformations, Me.Menu_Data_Contrasts, Me.Menu_Data_DataMatching, Me.Menu_Data_ClustRand, Me.Menu_Data_RandomSampling, Me.Menu_Data_GroupBy, Me.Menu_Data_Filter, Me._dataBoxCoxMenu, Me._dataContrastsItem})
+        Me.Menu_Data.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Data_Font, Me._MnuData_5, Me.Menu_Data_Sort, Me.Menu_Data_SortMySheet, Me.Menu_Data_Fill, Me._MnuData_12, Me.Menu_Data_VariableInfo, Me._MnuData_10, Me.Menu_Data_DataEntrySearch, Me.Menu_Data_Rename, Me.Menu_Data_Transformations, Me.Menu_Data_ValueLabels, Me.Menu_Data_Stack, Me.Menu_Data_Unstack, Me.Menu_Data_BoxCoxTransformations, Me.Menu_Data_Contrasts, Me.Menu_Data_DataMatching, Me.Menu_Data_ClustRand, Me.Menu_Data_RandomSampling, Me.Menu_Data_GroupBy, Me.Menu_Data_Filter})
         Me.Menu_Data.Name = "Menu_Data"
         '
         'Menu_Data_Rename
@@ -4234,7 +3590,7 @@ Partial Class GrdFrm
         '
         'Context_FPSDS
         '
-        Me.Context_FPSDS.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Context_FPSDS_Undo, Me.fpsDsRedoItem, Me.Context_FPSDS_Copy, Me.fpsDsRenameItem, Me.Context_FPSDS_CopyAll, Me.Context_FPSDS_Insert, Me.Context_FPSDS_Delete, Me.fpsDsChooseStatisticsItem, Me.fpsDsHideTableItem, Me.fpsDsFormatItem, Me.Context_FPSDS_Redo, Me.Context_FPSDS_Rename, Me.Context_FPSDS_ChooseStatistics, Me.Context_FPSDS_HideTable, Me.Context_FPSDS_Format})
+        Me.Context_FPSDS.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Context_FPSDS_Undo, Me.Context_FPSDS_Copy, Me.Context_FPSDS_CopyAll, Me.Context_FPSDS_Insert, Me.Context_FPSDS_Delete, Me.Context_FPSDS_Redo, Me.Context_FPSDS_Rename, Me.Context_FPSDS_ChooseStatistics, Me.Context_FPSDS_HideTable, Me.Context_FPSDS_Format})
         Me.Context_FPSDS.Name = "Context_FPSDS"
         '
         'Context_FPSDS_Redo
@@ -4582,7 +3938,7 @@ Partial Class GrdFrm
         '
         'Menu_File
         '
-        Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.fileDescriptionItem, Me.fileExportAccessItem, Me.Menu_File_New, Me.Menu_File_Open, Me.Menu_File_Save, Me.Menu_File_Last1, Me.fileRecentMenu, Me.fileSaveSubsetItem, Me.fileSeparator62, Me.fileExportSubsetMenu, Me.Menu_File_Merge, Me.Menu_File_Separator, Me._MnuFile_7, Me.Menu_File_PrinterSetup, Me.Menu_File_PrintSetup, Me.Menu_File_Print, Me.Menu_File_SaveAs, Me.Menu_File_Export, Me._MnuFile_15, Me.Menu_File_Exit, Me.Menu_File_Last2, Me.Menu_File_Last3, Me.Menu_File_Last4, Me.Menu_File_Last5, Me.Menu_File_Last6, Me.Menu_File_Last7, Me.Menu_File_Last8, Me._MnuFile_3, Me.Menu_File_OpenOther, Me.Menu_File_Options, Me.Menu_File_SaveSubset, Me.Menu_File_ExportSubset, Me.Menu_File_Recent, Me.Menu_File_Description, Me.Menu_File_OpenExample, Me.fileOpenOtherS0Item, Me.fileOpenOtherS0zItem, Me.fileExportS0Item, Me.fileExportS0zItem, Me.fileExportAccess97Item, Me.fileExportExcel97Item, Me.fileExportExcelItem, Me.fileExportCsvItem, Me.fileExportDelimitedItem, Me.fileExportFixedItem, Me.fileExportOtherItem, Me.fileOptionsItem, Me.Menu_Files_MoveTo})
+        Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_New, Me.Menu_File_Open, Me.Menu_File_Open_SavedSessions, Me.Menu_File_Save, Me.Menu_File_Last1, Me.fileSeparator62, Me.Menu_File_Merge, Me.Menu_File_Separator, Me._MnuFile_7, Me.Menu_File_PrinterSetup, Me.Menu_File_PrintSetup, Me.Menu_File_Print, Me.Menu_File_SaveAs, Me.Menu_File_SaveAs_ExistingSession, Me.Menu_File_Export, Me._MnuFile_15, Me.Menu_File_Exit, Me.Menu_File_Last2, Me.Menu_File_Last3, Me.Menu_File_Last4, Me.Menu_File_Last5, Me.Menu_File_Last6, Me.Menu_File_Last7, Me.Menu_File_Last8, Me._MnuFile_3, Me.Menu_File_OpenOther, Me.Menu_File_Options, Me.Menu_File_SaveSubset, Me.Menu_File_ExportSubset, Me.Menu_File_Recent, Me.Menu_File_Description, Me.Menu_File_OpenExample, Me.Menu_Files_MoveTo})
         Me.Menu_File.Name = "Menu_File"
         '
         'Menu_File_OpenExample
@@ -4593,73 +3949,17 @@ Partial Class GrdFrm
         '
         Me.openOtherSeparator8.Name = "openOtherSeparator8"
         '
-        'fileOpenOtherS0Item
-        '
-        Me.fileOpenOtherS0Item.Name = "fileOpenOtherS0Item"
-        '
-        'fileOpenOtherS0zItem
-        '
-        Me.fileOpenOtherS0zItem.Name = "fileOpenOtherS0zItem"
-        '
-        'fileExportS0Item
-        '
-        Me.fileExportS0Item.Name = "fileExportS0Item"
-        '
-        'fileExportS0zItem
-        '
-        Me.fileExportS0zItem.Name = "fileExportS0zItem"
-        '
         'exportSeparator28
         '
         Me.exportSeparator28.Name = "exportSeparator28"
-        '
-        'fileExportAccess97Item
-        '
-        Me.fileExportAccess97Item.Name = "fileExportAccess97Item"
-        '
-        'fileExportExcel97Item
-        '
-        Me.fileExportExcel97Item.Name = "fileExportExcel97Item"
-        '
-        'fileExportExcelItem
-        '
-        Me.fileExportExcelItem.Name = "fileExportExcelItem"
         '
         'exportSeparator52
         '
         Me.exportSeparator52.Name = "exportSeparator52"
         '
-        'fileExportCsvItem
-        '
-        Me.fileExportCsvItem.Name = "fileExportCsvItem"
-        '
-        'fileExportDelimitedItem
-        '
-        Me.fileExportDelimitedItem.Name = "fileExportDelimitedItem"
-        '
-        'fileExportFixedItem
-        '
-        Me.fileExportFixedItem.Name = "fileExportFixedItem"
-        '
         'exportSeparator53
         '
         Me.exportSeparator53.Name = "exportSeparator53"
-        '
-        'fileExportOtherItem
-        '
-        Me.fileExportOtherItem.Name = "fileExportOtherItem"
-        '
-        'editRedoItem
-        '
-        Me.editRedoItem.Name = "editRedoItem"
-        '
-        'editContextMenu
-        '
-        Me.editContextMenu.Name = "editContextMenu"
-        '
-        'contextEditRedoItem
-        '
-        Me.contextEditRedoItem.Name = "contextEditRedoItem"
         '
         'fpsSplit
         '
@@ -4668,18 +3968,6 @@ Partial Class GrdFrm
         'viEditContextMenu
         '
         Me.viEditContextMenu.Name = "viEditContextMenu"
-        '
-        'viContextEditItem
-        '
-        Me.viContextEditItem.Name = "viContextEditItem"
-        '
-        'viContextRedoItem
-        '
-        Me.viContextRedoItem.Name = "viContextRedoItem"
-        '
-        'viContextValueLabelHomeItem
-        '
-        Me.viContextValueLabelHomeItem.Name = "viContextValueLabelHomeItem"
         '
         'windowSeparator54
         '
@@ -4696,10 +3984,6 @@ Partial Class GrdFrm
         'panel224
         '
         Me.panel224.Name = "panel224"
-        '
-        'openButton
-        '
-        Me.openButton.Name = "openButton"
         '
         'lastButton
         '
@@ -4802,51 +4086,9 @@ Partial Class GrdFrm
         '
         Me.panel12.Name = "panel12"
         '
-        'viewMenu
-        '
-        Me.viewMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.viewShowValueLabelsItem, Me.viewFormulaBarItem, Me.viewSeparator50, Me.viewSeparator1, Me.viewVarInfoItem, Me.viewRotateViViewItem, Me.viewSeparator55, Me.viewToolbarItem, Me.viewBottomBarItem, Me.viewSeparator56, Me.viewZoomMenu})
-        Me.viewMenu.Name = "viewMenu"
-        '
-        'viewSeparator1
-        '
-        Me.viewSeparator1.Name = "viewSeparator1"
-        '
-        'fileOptionsItem
-        '
-        Me.fileOptionsItem.Name = "fileOptionsItem"
-        '
         'optionsSeparator51
         '
         Me.optionsSeparator51.Name = "optionsSeparator51"
-        '
-        'viewVarInfoItem
-        '
-        Me.viewVarInfoItem.Name = "viewVarInfoItem"
-        '
-        'viewRotateViViewItem
-        '
-        Me.viewRotateViViewItem.Name = "viewRotateViViewItem"
-        '
-        'viewSeparator55
-        '
-        Me.viewSeparator55.Name = "viewSeparator55"
-        '
-        'viewToolbarItem
-        '
-        Me.viewToolbarItem.Name = "viewToolbarItem"
-        '
-        'viewBottomBarItem
-        '
-        Me.viewBottomBarItem.Name = "viewBottomBarItem"
-        '
-        'viewSeparator56
-        '
-        Me.viewSeparator56.Name = "viewSeparator56"
-        '
-        'viewZoomMenu
-        '
-        Me.viewZoomMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.viewZoom40Item, Me.viewZoom50Item, Me.viewZoom75Item, Me.viewZoom100Item, Me.viewZoom125Item, Me.viewZoom150Item, Me.viewZoom200Item, Me.viewZoom300Item, Me.viewZoom400Item})
-        Me.viewZoomMenu.Name = "viewZoomMenu"
         '
         'MainMenu
         '
@@ -4856,11 +4098,13 @@ Partial Class GrdFrm
         'Spread
         '
         Me.Spread.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.PreviewSheet})
+        Me.Spread.ContextMenuStrip = Me.Context_EditVI
         Me.Spread.Name = "Spread"
         '
         'PreviewSpread
         '
         Me.PreviewSpread.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.Sheet})
+        Me.PreviewSpread.ContextMenuStrip = Me.Context_Edit
         Me.PreviewSpread.Name = "PreviewSpread"
         '
         'MainSplitter
@@ -4869,6 +4113,7 @@ Partial Class GrdFrm
         '
         'MainPanel
         '
+        Me.MainPanel.Controls.Add(Me.Btn_Open)
         Me.MainPanel.Name = "MainPanel"
         '
         'ClickMenuItem
@@ -4879,25 +4124,9 @@ Partial Class GrdFrm
         '
         Me.MenuItemSlotA.Name = "MenuItemSlotA"
         '
-        'MenuItemSlotB
-        '
-        Me.MenuItemSlotB.Name = "MenuItemSlotB"
-        '
-        'MenuItemSlotC
-        '
-        Me.MenuItemSlotC.Name = "MenuItemSlotC"
-        '
-        'MenuItemSlotD
-        '
-        Me.MenuItemSlotD.Name = "MenuItemSlotD"
-        '
         'SeparatorSlotA
         '
         Me.SeparatorSlotA.Name = "SeparatorSlotA"
-        '
-        'MenuItemSlotE
-        '
-        Me.MenuItemSlotE.Name = "MenuItemSlotE"
         '
         'SeparatorSlotB
         '
@@ -4907,98 +4136,25 @@ Partial Class GrdFrm
         '
         Me._separator33.Name = "_separator33"
         '
-        '_dataBoxCoxMenu
-        '
-        Me._dataBoxCoxMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me._boxCoxSingleItem, Me._boxCoxMultiGroupItem, Me._boxCoxLinRegItem})
-        Me._dataBoxCoxMenu.Name = "_dataBoxCoxMenu"
-        '
-        '_boxCoxSingleItem
-        '
-        Me._boxCoxSingleItem.Name = "_boxCoxSingleItem"
-        '
-        '_boxCoxMultiGroupItem
-        '
-        Me._boxCoxMultiGroupItem.Name = "_boxCoxMultiGroupItem"
-        '
-        '_boxCoxLinRegItem
-        '
-        Me._boxCoxLinRegItem.Name = "_boxCoxLinRegItem"
-        '
         '_separator50
         '
         Me._separator50.Name = "_separator50"
-        '
-        '_helpVideosItem
-        '
-        Me._helpVideosItem.Name = "_helpVideosItem"
-        '
-        '_helpVideosDataWindowItem
-        '
-        Me._helpVideosDataWindowItem.Name = "_helpVideosDataWindowItem"
         '
         '_separator52
         '
         Me._separator52.Name = "_separator52"
         '
-        '_helpVideosGettingStartedItem
-        '
-        Me._helpVideosGettingStartedItem.Name = "_helpVideosGettingStartedItem"
-        '
         '_separator53
         '
         Me._separator53.Name = "_separator53"
-        '
-        '_helpVideosAllItem
-        '
-        Me._helpVideosAllItem.Name = "_helpVideosAllItem"
-        '
-        '_helpGettingStartedWindowItem
-        '
-        Me._helpGettingStartedWindowItem.Name = "_helpGettingStartedWindowItem"
         '
         '_helpVideosButton
         '
         Me._helpVideosButton.Name = "_helpVideosButton"
         '
-        '_helpVideosRenamingColumnsItem
-        '
-        Me._helpVideosRenamingColumnsItem.Name = "_helpVideosRenamingColumnsItem"
-        '
-        '_helpVideosColumnLabelsItem
-        '
-        Me._helpVideosColumnLabelsItem.Name = "_helpVideosColumnLabelsItem"
-        '
-        '_helpVideosDataTypeFormatItem
-        '
-        Me._helpVideosDataTypeFormatItem.Name = "_helpVideosDataTypeFormatItem"
-        '
-        '_helpVideosValueLabelsItem
-        '
-        Me._helpVideosValueLabelsItem.Name = "_helpVideosValueLabelsItem"
-        '
-        '_helpVideosValueOrderItem
-        '
-        Me._helpVideosValueOrderItem.Name = "_helpVideosValueOrderItem"
-        '
-        '_helpVideosTransformationsItem
-        '
-        Me._helpVideosTransformationsItem.Name = "_helpVideosTransformationsItem"
-        '
-        '_helpVideosFiltersItem
-        '
-        Me._helpVideosFiltersItem.Name = "_helpVideosFiltersItem"
-        '
-        '_helpVideosDataFillToolItem
-        '
-        Me._helpVideosDataFillToolItem.Name = "_helpVideosDataFillToolItem"
-        '
         '_purchaseButton
         '
         Me._purchaseButton.Name = "_purchaseButton"
-        '
-        '_dataContrastsItem
-        '
-        Me._dataContrastsItem.Name = "_dataContrastsItem"
         '
         '_separator79
         '
@@ -5045,25 +4201,9 @@ Partial Class GrdFrm
         '
         Me._separator143.Name = "_separator143"
         '
-        '_viewDescStatItem
-        '
-        Me._viewDescStatItem.Name = "_viewDescStatItem"
-        '
         '_descStatOpenCurvedPanel
         '
         Me._descStatOpenCurvedPanel.Name = "_descStatOpenCurvedPanel"
-        '
-        'MenuItem10
-        '
-        Me.MenuItem10.Name = "MenuItem10"
-        '
-        'MenuItem11
-        '
-        Me.MenuItem11.Name = "MenuItem11"
-        '
-        'MenuItem9
-        '
-        Me.MenuItem9.Name = "MenuItem9"
         '
         'MenuItem7
         '
@@ -5111,6 +4251,7 @@ Partial Class GrdFrm
         '
         'SpreadSheet
         '
+        Me.SpreadSheet.ContextMenuStrip = Me.Context_FPSDS
         Me.SpreadSheet.Name = "SpreadSheet"
         '
         'EditorTextBox
@@ -5185,10 +4326,6 @@ Partial Class GrdFrm
         '
         Me.OrangeButtonTwo.Name = "OrangeButtonTwo"
         '
-        'OrangeButtonThree
-        '
-        Me.OrangeButtonThree.Name = "OrangeButtonThree"
-        '
         'OrangeButtonFour
         '
         Me.OrangeButtonFour.Name = "OrangeButtonFour"
@@ -5200,10 +4337,6 @@ Partial Class GrdFrm
         'TransformationsMenuItem
         '
         Me.TransformationsMenuItem.Name = "TransformationsMenuItem"
-        '
-        'Umber
-        '
-        Me.Umber.Name = "Umber"
         '
         'OrangeButtonSix
         '
@@ -5233,10 +4366,6 @@ Partial Class GrdFrm
         '
         Me.PanelMain.Name = "PanelMain"
         '
-        'MenuItemFive
-        '
-        Me.MenuItemFive.Name = "MenuItemFive"
-        '
         'DropDownPopupSecond
         '
         Me.DropDownPopupSecond.Name = "DropDownPopupSecond"
@@ -5253,17 +4382,9 @@ Partial Class GrdFrm
         '
         Me.PanelTop.Name = "PanelTop"
         '
-        'MenuItemSix
-        '
-        Me.MenuItemSix.Name = "MenuItemSix"
-        '
         'SplitContainer1
         '
         Me.SplitContainer1.Name = "SplitContainer1"
-        '
-        'ContextMenuMain
-        '
-        Me.ContextMenuMain.Name = "ContextMenuMain"
         '
         'MenuItemSlot13
         '
@@ -5325,21 +4446,9 @@ Partial Class GrdFrm
         '
         Me.PanelCurved.Name = "PanelCurved"
         '
-        'MenuItemThree
-        '
-        Me.MenuItemThree.Name = "MenuItemThree"
-        '
-        'MenuItemFour
-        '
-        Me.MenuItemFour.Name = "MenuItemFour"
-        '
         'HoverButtonSecondary
         '
         Me.HoverButtonSecondary.Name = "HoverButtonSecondary"
-        '
-        'VarInfoHoldMenuItem
-        '
-        Me.VarInfoHoldMenuItem.Name = "VarInfoHoldMenuItem"
         '
         'PanelHeader
         '
@@ -5353,10 +4462,6 @@ Partial Class GrdFrm
         '
         Me.CurvedPanel2.Name = "CurvedPanel2"
         '
-        'MenuItem23
-        '
-        Me.MenuItem23.Name = "MenuItem23"
-        '
         'FirstMenuItem
         '
         Me.FirstMenuItem.Name = "FirstMenuItem"
@@ -5368,10 +4473,6 @@ Partial Class GrdFrm
         'ContentPanel
         '
         Me.ContentPanel.Name = "ContentPanel"
-        '
-        'MenuItem15
-        '
-        Me.MenuItem15.Name = "MenuItem15"
         '
         'PanelCurvedAlt
         '
@@ -5389,54 +4490,6 @@ Partial Class GrdFrm
         '
         Me.MenuItemTertiary.Name = "MenuItemTertiary"
         '
-        'MenuItemBlankCellFilter
-        '
-        Me.MenuItemBlankCellFilter.Name = "MenuItemBlankCellFilter"
-        '
-        'MenuItemFlag
-        '
-        Me.MenuItemFlag.Name = "MenuItemFlag"
-        '
-        'SecondaryMenu
-        '
-        Me.SecondaryMenu.Name = "SecondaryMenu"
-        '
-        'MenuItem012
-        '
-        Me.MenuItem012.Name = "MenuItem012"
-        '
-        'MenuItem02
-        '
-        Me.MenuItem02.Name = "MenuItem02"
-        '
-        'MenuItem03
-        '
-        Me.MenuItem03.Name = "MenuItem03"
-        '
-        'MenuItem042
-        '
-        Me.MenuItem042.Name = "MenuItem042"
-        '
-        'MenuItem05
-        '
-        Me.MenuItem05.Name = "MenuItem05"
-        '
-        'MenuItem062
-        '
-        Me.MenuItem062.Name = "MenuItem062"
-        '
-        'MenuItem072
-        '
-        Me.MenuItem072.Name = "MenuItem072"
-        '
-        'MenuItem08
-        '
-        Me.MenuItem08.Name = "MenuItem08"
-        '
-        'MenuItem19
-        '
-        Me.MenuItem19.Name = "MenuItem19"
-        '
         'NoteMenuItem
         '
         Me.NoteMenuItem.Name = "NoteMenuItem"
@@ -5444,54 +4497,6 @@ Partial Class GrdFrm
         'EditNoteMenuItem
         '
         Me.EditNoteMenuItem.Name = "EditNoteMenuItem"
-        '
-        'Raven
-        '
-        Me.Raven.Name = "Raven"
-        '
-        'SelectVariablesMenuItem
-        '
-        Me.SelectVariablesMenuItem.Name = "SelectVariablesMenuItem"
-        '
-        'Velvet
-        '
-        Me.Velvet.Name = "Velvet"
-        '
-        'SelectRowsMenuItem
-        '
-        Me.SelectRowsMenuItem.Name = "SelectRowsMenuItem"
-        '
-        'SelectColumnsMenuItem
-        '
-        Me.SelectColumnsMenuItem.Name = "SelectColumnsMenuItem"
-        '
-        'SelectNonContigColumnsMenuItem
-        '
-        Me.SelectNonContigColumnsMenuItem.Name = "SelectNonContigColumnsMenuItem"
-        '
-        'FillSeriesEditMenuItem
-        '
-        Me.FillSeriesEditMenuItem.Name = "FillSeriesEditMenuItem"
-        '
-        'AutoRecalculateMenuItem
-        '
-        Me.AutoRecalculateMenuItem.Name = "AutoRecalculateMenuItem"
-        '
-        'DefineValueLabelsMenuItem
-        '
-        Me.DefineValueLabelsMenuItem.Name = "DefineValueLabelsMenuItem"
-        '
-        'RecodeMenuItem
-        '
-        Me.RecodeMenuItem.Name = "RecodeMenuItem"
-        '
-        'BatchReplacementMenuItem
-        '
-        Me.BatchReplacementMenuItem.Name = "BatchReplacementMenuItem"
-        '
-        'MenuItem182
-        '
-        Me.MenuItem182.Name = "MenuItem182"
         '
         'MenuItem113
         '
@@ -5613,125 +4618,9 @@ Partial Class GrdFrm
         '
         Me.Label01.Name = "Label01"
         '
-        'MenuItemOne
-        '
-        Me.MenuItemOne.Name = "MenuItemOne"
-        '
-        'MenuItem18
-        '
-        Me.MenuItem18.Name = "MenuItem18"
-        '
-        'VarInfoContextMenu
-        '
-        Me.VarInfoContextMenu.Name = "VarInfoContextMenu"
-        '
-        'ContextMenu1
-        '
-        Me.ContextMenu1.Name = "ContextMenu1"
-        '
         'Separator04
         '
         Me.Separator04.Name = "Separator04"
-        '
-        'MenuItemSlot1
-        '
-        Me.MenuItemSlot1.Name = "MenuItemSlot1"
-        '
-        'MenuItemSlot2
-        '
-        Me.MenuItemSlot2.Name = "MenuItemSlot2"
-        '
-        'MenuItem163
-        '
-        Me.MenuItem163.Name = "MenuItem163"
-        '
-        'MenuItemSlot5
-        '
-        Me.MenuItemSlot5.Name = "MenuItemSlot5"
-        '
-        'MenuItemSlot8
-        '
-        Me.MenuItemSlot8.Name = "MenuItemSlot8"
-        '
-        'MenuItemSlot9
-        '
-        Me.MenuItemSlot9.Name = "MenuItemSlot9"
-        '
-        'MenuItemSlot7
-        '
-        Me.MenuItemSlot7.Name = "MenuItemSlot7"
-        '
-        'MenuItemSlot6
-        '
-        Me.MenuItemSlot6.Name = "MenuItemSlot6"
-        '
-        'MenuItemSlot10
-        '
-        Me.MenuItemSlot10.Name = "MenuItemSlot10"
-        '
-        'MenuItemSlot11
-        '
-        Me.MenuItemSlot11.Name = "MenuItemSlot11"
-        '
-        'MenuItemSlot3
-        '
-        Me.MenuItemSlot3.Name = "MenuItemSlot3"
-        '
-        'MenuItemSlot4
-        '
-        Me.MenuItemSlot4.Name = "MenuItemSlot4"
-        '
-        'MenuItem032
-        '
-        Me.MenuItem032.Name = "MenuItem032"
-        '
-        'MenuItem06
-        '
-        Me.MenuItem06.Name = "MenuItem06"
-        '
-        'MenuItem07
-        '
-        Me.MenuItem07.Name = "MenuItem07"
-        '
-        'MenuItem052
-        '
-        Me.MenuItem052.Name = "MenuItem052"
-        '
-        'MenuItem04
-        '
-        Me.MenuItem04.Name = "MenuItem04"
-        '
-        'MenuItem082
-        '
-        Me.MenuItem082.Name = "MenuItem082"
-        '
-        'MenuItem09
-        '
-        Me.MenuItem09.Name = "MenuItem09"
-        '
-        'MenuItem01
-        '
-        Me.MenuItem01.Name = "MenuItem01"
-        '
-        'MenuItem022
-        '
-        Me.MenuItem022.Name = "MenuItem022"
-        '
-        'FileExportToRMenuItem
-        '
-        Me.FileExportToRMenuItem.Name = "FileExportToRMenuItem"
-        '
-        'FileExportSubsetToRMenuItem
-        '
-        Me.FileExportSubsetToRMenuItem.Name = "FileExportSubsetToRMenuItem"
-        '
-        'MenuItemTwo
-        '
-        Me.MenuItemTwo.Name = "MenuItemTwo"
-        '
-        'PurchaseMenuItem
-        '
-        Me.PurchaseMenuItem.Name = "PurchaseMenuItem"
         '
         'GrdFrm
         '
@@ -5834,7 +4723,6 @@ Partial Class GrdFrm
         Me.Controls.Add(Me.Btn_Help)
         Me.Controls.Add(Me.Btn_New)
         Me.Controls.Add(Me.PanelNC224)
-        Me.Controls.Add(Me.Btn_Open)
         Me.Controls.Add(Me.Btn_Last)
         Me.Controls.Add(Me.Btn_Save)
         Me.Controls.Add(Me.Btn_NavWindow)
@@ -5911,7 +4799,6 @@ Partial Class GrdFrm
         Me.Controls.Add(Me.helpButton)
         Me.Controls.Add(Me.newButton)
         Me.Controls.Add(Me.panel224)
-        Me.Controls.Add(Me.openButton)
         Me.Controls.Add(Me.lastButton)
         Me.Controls.Add(Me.saveButton)
         Me.Controls.Add(Me.navWindowButton)
@@ -5963,7 +4850,6 @@ Partial Class GrdFrm
         Me.Controls.Add(Me.ActionButton)
         Me.Controls.Add(Me.OrangeButton)
         Me.Controls.Add(Me.OrangeButtonTwo)
-        Me.Controls.Add(Me.OrangeButtonThree)
         Me.Controls.Add(Me.OrangeButtonFour)
         Me.Controls.Add(Me.OrangeButtonFive)
         Me.Controls.Add(Me.OrangeButtonSix)

@@ -51,27 +51,27 @@ Partial Public NotInheritable Class GrdFrm
 			AttachClickHandlers(Ctl, MenuEvents.MenuClickKind.EditMenu)
 		Next Ctl
 
-		For Each Ctl In MenuItemOne.DropDownItems
+		For Each Ctl In Menu_View.DropDownItems
 			AttachClickHandlers(Ctl, MenuEvents.MenuClickKind.DataMenu)
 		Next Ctl
 
-		For Each Ctl In MenuItem18.DropDownItems
+		For Each Ctl In Menu_Data.DropDownItems
 			AttachClickHandlers(Ctl, MenuEvents.MenuClickKind.AnalysisMenu)
 		Next Ctl
 
-		For Each Ctl In ContextMenuMain.Items
+		For Each Ctl In Context_FormulaBox.Items
 			AttachClickHandlers(Ctl, MenuEvents.MenuClickKind.ContextMenu)
 		Next Ctl
 
-		For Each Ctl In editContextMenu.Items
+		For Each Ctl In Context_Edit.Items
 			AttachClickHandlers(Ctl, MenuEvents.MenuClickKind.ContextMenu)
 		Next Ctl
 
-		For Each Ctl In VarInfoContextMenu.Items
+		For Each Ctl In Context_EditVI.Items
 			AttachClickHandlers(Ctl, MenuEvents.MenuClickKind.ContextMenu)
 		Next Ctl
 
-		For Each Ctl In ContextMenu1.Items
+		For Each Ctl In Context_FPSDS.Items
 			AttachClickHandlers(Ctl, MenuEvents.MenuClickKind.ContextMenu)
 		Next Ctl
 
@@ -131,7 +131,7 @@ Partial Public NotInheritable Class GrdFrm
 
 				FileSubs(21)
 
-			Case MenuItemSlotB.Name, MenuItemSlotC.Name, MenuItemSlotE.Name, MenuItemSlot1.Name, MenuItemSlot2.Name, MenuItemSlotD.Name
+			Case Menu_File_OpenOther_Access.Name, Menu_File_OpenOther_Excel.Name, Menu_File_OpenOther_Text.Name, Menu_File_OpenOther_Other.Name, Menu_File_OpenOther_s0.Name, Menu_File_OpenOther_s0z.Name
 
 				' The last part of the split item name becomes the upper-cased, trimmed file name.
 				SplitIndex = SeriesModule.SplitByAnyChar(CType(d, ToolStripMenuItem).Name, StringTable.ReadString(78470), SplitFName)
@@ -153,21 +153,21 @@ Partial Public NotInheritable Class GrdFrm
 				FileSubs(11)
 			Case Menu_File_SaveAs.Name
 				FileSubs(12)
-			Case MenuItem163.Name
+			Case Menu_File_SaveSubset.Name
 				FileSubs(13)
-			Case GetMenuItemSlot12().Name, MenuItemSlot5.Name, MenuItemSlot8.Name, MenuItemSlot9.Name, MenuItemSlot7.Name, MenuItemSlot6.Name, MenuItemSlot10.Name, MenuItemSlot11.Name, MenuItemSlot3.Name, MenuItemSlot4.Name
+			Case Menu_File_Export_s0.Name, Menu_File_Export_s0z.Name, Menu_File_Export_Access97.Name, Menu_File_Export_Excel97.Name, Menu_File_Export_Excel.Name, Menu_File_Export_csv.Name, Menu_File_Export_Delimited.Name, Menu_File_Export_Fixed.Name, Menu_File_Export_Other.Name, Menu_File_Export_Access.Name
 				SplitIndex = SeriesModule.SplitByAnyChar(CType(d, ToolStripMenuItem).Name, StringTable.ReadString(78470), SplitFName)
 				_currentFilePath = Trim(UCase(SplitFName(SplitIndex)))
 
 				FileSubs(14)
 
-			Case MenuItem02.Name, MenuItem032.Name, MenuItem06.Name, MenuItem07.Name, MenuItem052.Name, MenuItem04.Name, MenuItem082.Name, MenuItem09.Name, MenuItem01.Name, MenuItem022.Name
+			Case Menu_File_ExportSubset_s0.Name, Menu_File_ExportSubset_s0z.Name, Menu_File_ExportSubset_Access97.Name, Menu_File_ExportSubset_Excel97.Name, Menu_File_ExportSubset_Excel.Name, Menu_File_ExportSubset_csv.Name, Menu_File_ExportSubset_Delimited.Name, Menu_File_ExportSubset_Fixed.Name, Menu_File_ExportSubset_Other.Name, Menu_File_ExportSubset_Access.Name
 				SplitIndex = SeriesModule.SplitByAnyChar(CType(d, ToolStripMenuItem).Name, StringTable.ReadString(78470), SplitFName)
 				_currentFilePath = Trim(UCase(SplitFName(SplitIndex)))
 
 				FileSubs(15)
 
-			Case FileExportToRMenuItem.Name, FileExportSubsetToRMenuItem.Name
+			Case Menu_File_Export_ToR.Name, Menu_File_ExportSubset_ToR.Name
 				FileSubs(51)
 
 			Case Menu_File_Merge.Name
@@ -183,10 +183,10 @@ Partial Public NotInheritable Class GrdFrm
 				FileSubs(18)
 
 			' This file-menu item runs edit command 30 rather than a FileSubs code.
-			Case MenuItemTwo.Name
+			Case Menu_File_Options.Name
 				ExecuteEditCommand(30)
 
-			Case PurchaseMenuItem.Name
+			Case Menu_File_Description.Name
 				FileSubs(19)
 
 			Case Menu_File_Exit.Name

@@ -403,10 +403,10 @@ Partial Class SpreadSortFrm
     Friend WithEvents Var1AscendingRadio As RenlevoControls.RadioButtonNC
 
     Friend Function cbo(ByVal index As Integer) As RenlevoControls.ComboBoxNC
-        Return CType(Choose(index + 1, SortVar0ComboBox, SortVar1ComboBox, SortVar2ComboBox), RenlevoControls.ComboBoxNC)
+        Return _comboBoxes(index)
     End Function
     Friend Function ckDesc(ByVal index As Integer) As RenlevoControls.RadioButtonNC
-        Return CType(Choose(index + 1, Var1DescendingRadio, Var2DescendingRadio, Var3DescendingRadio), RenlevoControls.RadioButtonNC)
+        Return _radioButtons(index)
     End Function
 End Class
 End Namespace

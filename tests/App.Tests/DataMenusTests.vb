@@ -1,0 +1,95 @@
+''' <summary>
+''' The data window's menus as a user finds them in its menu bar: the window's Load (raised as showing
+''' the window raises it) wires the File, Edit, View, Data and context menus in InitializeMenus and
+''' then stops at the hidden-store wall in HelpMenuHandlers.AttachMenuHandlers (the indexed
+''' property named by string 515877), so the tests begin behind that wall.
+''' </summary>
+Public Class DataMenusTests
+
+    ''' <summary>
+    ''' Data > Sort opens the sort dialog; the user picks variable 1 as the first key and Descending,
+    ''' then Ascending, and presses OK: the rows of both variables come out in that order.
+    ''' </summary>
+    <Fact>
+    Public Sub DataSortSortsTheSheetInTheChosenOrder()
+        Dim grd As ZENDEZO.GrdFrm = LoadedDataWindow()
+        Try
+            For r As Integer = 0 To 4
+                grd.Sheet.SetValue(r, 0, CDbl({3, 1, 5, 2, 4}(r)))
+                grd.Sheet.SetValue(r, 1, {"c", "a", "e", "b", "d"}(r))
+            Next
+            Dim sortItem As System.Windows.Forms.ToolStripItem = grd.Menu_Data.DropDownItems.Find("Menu_Data_Sort", False).Single()
+            Assert.Contains(grd.Menu_Data, grd.MainMenu.Items.Cast(Of System.Windows.Forms.ToolStripItem)())
+
+            SortByVariable1(sortItem, False)
+            Assert.Equal({5.0, 4.0, 3.0, 2.0, 1.0}, Enumerable.Range(0, 5).Select(Function(r) CDbl(grd.Sheet.GetValue(r, 0))))
+            Assert.Equal({"e", "d", "c", "b", "a"}, Enumerable.Range(0, 5).Select(Function(r) CStr(grd.Sheet.GetValue(r, 1))))
+
+            SortByVariable1(sortItem, True)
+            Assert.Equal({1.0, 2.0, 3.0, 4.0, 5.0}, Enumerable.Range(0, 5).Select(Function(r) CDbl(grd.Sheet.GetValue(r, 0))))
+            Assert.Equal({"a", "b", "c", "d", "e"}, Enumerable.Range(0, 5).Select(Function(r) CStr(grd.Sheet.GetValue(r, 1))))
+        Finally
+            grd.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' View > Show value labels, the View menu's item that DispatchMenuClick toggles: the data window
+    ''' shows value labels in place of values (DecimalSeparatorIndex 1) and the item is ticked, and a
+    ''' second click turns both off.
+    ''' </summary>
+    <Fact>
+    Public Sub ViewShowValueLabelsTogglesTheLabelsAndItsTick()
+        Dim grd As ZENDEZO.GrdFrm = LoadedDataWindow()
+        Dim saved As Integer = GlobalSettings.DecimalSeparatorIndex
+        Try
+            GlobalSettings.DecimalSeparatorIndex = 0
+            Dim item As System.Windows.Forms.ToolStripMenuItem = grd.Menu_View.DropDownItems.OfType(Of System.Windows.Forms.ToolStripMenuItem)().Single(Function(i) i.Name = "Menu_View_ShowValueLabels")
+            item.PerformClick()
+            Assert.Equal(1, GlobalSettings.DecimalSeparatorIndex)
+            Assert.True(item.Checked)
+            item.PerformClick()
+            Assert.Equal(0, GlobalSettings.DecimalSeparatorIndex)
+            Assert.False(item.Checked)
+        Finally
+            GlobalSettings.DecimalSeparatorIndex = saved
+            grd.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The data window with a new sheet of 5 variables by 10 rows, emptied, its Load run as far as
+    ''' the hidden-store wall; variables 1 and 2 are named, and the sort keeps the cells it replaces
+    ''' for its undo in the temporary folder.
+    ''' </summary>
+    Private Shared Function LoadedDataWindow() As ZENDEZO.GrdFrm
+        Dim grd As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
+        GlobalSettings.ChartHeight = 5
+        GlobalSettings.ChartLeft = 10
+        grd.ResetWorkbook()
+        Try
+            GetType(System.Windows.Forms.Form).GetMethod("OnLoad", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grd, {EventArgs.Empty})
+        Catch wall As TargetInvocationException When TypeOf wall.InnerException Is MissingMemberException
+        End Try
+        grd.GrdFrmLoadedFlag = True
+        grd.Sheet.ClearRange(0, 0, grd.Sheet.RowCount, grd.Sheet.ColumnCount, True)
+        ProcDataHelpers.UpdateVariableCell(1, True, True, "X1", False, True)
+        ProcDataHelpers.UpdateVariableCell(2, True, True, "X2", False, True)
+        GlobalSettings.YAxisLabel = IO.Path.GetTempPath()
+        Return grd
+    End Function
+
+    ''' <summary>Clicks the sort item; in the dialog the user picks variable 1 and an order and presses OK.</summary>
+    Private Shared Sub SortByVariable1(ByVal sortItem As System.Windows.Forms.ToolStripItem, ByVal ascending As Boolean)
+        Dim dialog As ZENDEZO.SpreadSortFrm = AppHost.Forms.SortSheetDlg
+        AddHandler dialog.Shown,
+            Sub()
+                dialog.SortVar0ComboBox.SelectedIndex = 1
+                dialog.Var1AscendingRadio.Checked = ascending
+                dialog.Var1DescendingRadio.Checked = Not ascending
+                dialog.OkButton.PerformClick()
+            End Sub
+        sortItem.PerformClick()
+    End Sub
+
+End Class
