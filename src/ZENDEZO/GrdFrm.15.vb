@@ -38,11 +38,11 @@ Partial Public NotInheritable Class GrdFrm
 		' When a context menu opens, it takes its undo text and enabled state from the main menu
 		' so they match.
 		Context_FPSDS_Undo.Text = Menu_Edit_Undo.Text
-		FirstMenuItem.Text = GetMenuItemSlot12().Text
+		Context_FPSDS_Redo.Text = GetMenuItemSlot12().Text
 		Context_FPSDS_Undo.Enabled = Menu_Edit_Undo.Enabled
-		FirstMenuItem.Enabled = GetMenuItemSlot12().Enabled
+		Context_FPSDS_Redo.Enabled = GetMenuItemSlot12().Enabled
 		' The column index is 0-based, so 1 is added to show a 1-based number.
-		MenuItemB.Text = StringTable.ReadString(421917) & CStr(GetSheetView().ActiveColumnIndex + 1)
+		Context_FPSDS_Rename.Text = StringTable.ReadString(421917) & CStr(GetSheetView().ActiveColumnIndex + 1)
 		UpdateInsertDeleteItems(Context_FPSDS_Delete, Context_FPSDS_Insert)
 
 	End Sub

@@ -53,7 +53,7 @@ Private Sub OnContextMenuItemClick(ByVal eventSender As System.Object, ByVal eve
             
             Case Context_Edit_Undo.Name, Context_EditVI_Undo.Name, Context_Formula_Undo.Name, Context_FPSDS_Undo.Name
                 Menu_Edit_Undo.PerformClick()
-            Case GetMenuItemSlot13().Name, GetMenuItemSlot15().Name, GetMenuItemTertiary().Name, FirstMenuItem.Name
+            Case GetMenuItemSlot13().Name, GetMenuItemSlot15().Name, GetMenuItemTertiary().Name, Context_FPSDS_Redo.Name
                 GetMenuItemSlot12().PerformClick()
             Case Context_Edit_Cut.Name, Context_EditVI_Cut.Name, Context_Formula_Cut.Name
                 Menu_Edit_Cut.PerformClick()
@@ -81,7 +81,7 @@ Private Sub OnContextMenuItemClick(ByVal eventSender As System.Object, ByVal eve
                 Menu_Edit_Replace.PerformClick()
             ' Several context items all open the variable name dialog; no item here opens any
             ' other variable-info field.
-            Case MenuItem162.Name, MenuItem153.Name, MenuItemB.Name
+            Case MenuItem162.Name, MenuItem153.Name, Context_FPSDS_Rename.Name
                 Menu_Data_VariableInfo_Name.PerformClick()
             Case Context_Edit_VarInfo_Name.Name
                 Menu_Data_VariableInfo_Name.PerformClick()

@@ -109,12 +109,10 @@ Partial Class GrdFrm
     Friend WithEvents Button03 As RenlevoControls.ButtonNC
     Friend WithEvents PanelTop As RenlevoControls.PanelNC
     Friend WithEvents SplitContainer1 As RenlevoControls.SplitContainerNC
-    Friend WithEvents MenuItemSlot13 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuItem162 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AddCaseMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents FilterMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Zephyr As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItemSlot15 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuItemSlot16 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuItemPrimary As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuItemSecondary As System.Windows.Forms.ToolStripMenuItem
@@ -128,21 +126,16 @@ Partial Class GrdFrm
     Friend WithEvents PanelHeader As RenlevoControls.PanelNC
     Friend WithEvents CurvedPanel As RenlevoControls.PanelCurvedNC
     Friend WithEvents CurvedPanel2 As RenlevoControls.PanelCurvedNC
-    Friend WithEvents FirstMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItemB As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ContentPanel As RenlevoControls.PanelNC
     Friend WithEvents PanelCurvedAlt As RenlevoControls.PanelCurvedNC
     Friend WithEvents SpacerPanel As RenlevoControls.PanelNC
     Friend WithEvents PanelLegend As RenlevoControls.PanelNC
-    Friend WithEvents MenuItemTertiary As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents NoteMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents EditNoteMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuItem113 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuItem12 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuItem133 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuItem14 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItemQuaternary As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItemQuinary As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Sable As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuItem142 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents VariableInfoItem9 As System.Windows.Forms.ToolStripMenuItem
@@ -278,7 +271,7 @@ Partial Class GrdFrm
         Return MainSplitter
     End Function
     Friend Function GetMenuItemSlot13() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItemSlot13
+        Return Context_Edit_Redo
     End Function
     Friend Function GetFilterMenuItem() As System.Windows.Forms.ToolStripMenuItem
         Return FilterMenuItem
@@ -287,7 +280,7 @@ Partial Class GrdFrm
         SpreadSheet = value
     End Sub
     Friend Function GetMenuItemSlot15() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItemSlot15
+        Return Context_EditVI_Redo
     End Function
     Friend Function GetMenuItemSlot16() As System.Windows.Forms.ToolStripMenuItem
         Return MenuItemSlot16
@@ -344,13 +337,13 @@ Partial Class GrdFrm
         Return textBox1
     End Function
     Friend Function GetMenuItemTertiary() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItemTertiary
+        Return Context_Formula_Redo
     End Function
     Friend Function GetMenuItemQuaternary() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItemQuaternary
+        Return Context_Formula_Expand
     End Function
     Friend Function GetMenuItemQuinary() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItemQuinary
+        Return Context_Formula_Collapse
     End Function
     Friend Function GetSeparatorMain() As System.Windows.Forms.ToolStripSeparator
         Return Context_Formula_Separator2
@@ -1179,12 +1172,10 @@ Partial Class GrdFrm
         Me.Button03 = New RenlevoControls.ButtonNC()
         Me.PanelTop = New RenlevoControls.PanelNC()
         Me.SplitContainer1 = New RenlevoControls.SplitContainerNC()
-        Me.MenuItemSlot13 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem162 = New System.Windows.Forms.ToolStripMenuItem()
         Me.AddCaseMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.FilterMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.Zephyr = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemSlot15 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItemSlot16 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItemPrimary = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItemSecondary = New System.Windows.Forms.ToolStripMenuItem()
@@ -1198,21 +1189,16 @@ Partial Class GrdFrm
         Me.PanelHeader = New RenlevoControls.PanelNC()
         Me.CurvedPanel = New RenlevoControls.PanelCurvedNC()
         Me.CurvedPanel2 = New RenlevoControls.PanelCurvedNC()
-        Me.FirstMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemB = New System.Windows.Forms.ToolStripMenuItem()
         Me.ContentPanel = New RenlevoControls.PanelNC()
         Me.PanelCurvedAlt = New RenlevoControls.PanelCurvedNC()
         Me.SpacerPanel = New RenlevoControls.PanelNC()
         Me.PanelLegend = New RenlevoControls.PanelNC()
-        Me.MenuItemTertiary = New System.Windows.Forms.ToolStripMenuItem()
         Me.NoteMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.EditNoteMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem113 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem12 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem133 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem14 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemQuaternary = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemQuinary = New System.Windows.Forms.ToolStripMenuItem()
         Me.Sable = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem142 = New System.Windows.Forms.ToolStripMenuItem()
         Me.VariableInfoItem9 = New System.Windows.Forms.ToolStripMenuItem()
@@ -4386,10 +4372,6 @@ Partial Class GrdFrm
         '
         Me.SplitContainer1.Name = "SplitContainer1"
         '
-        'MenuItemSlot13
-        '
-        Me.MenuItemSlot13.Name = "MenuItemSlot13"
-        '
         'MenuItem162
         '
         Me.MenuItem162.Name = "MenuItem162"
@@ -4405,10 +4387,6 @@ Partial Class GrdFrm
         'Zephyr
         '
         Me.Zephyr.Name = "Zephyr"
-        '
-        'MenuItemSlot15
-        '
-        Me.MenuItemSlot15.Name = "MenuItemSlot15"
         '
         'MenuItemSlot16
         '
@@ -4462,14 +4440,6 @@ Partial Class GrdFrm
         '
         Me.CurvedPanel2.Name = "CurvedPanel2"
         '
-        'FirstMenuItem
-        '
-        Me.FirstMenuItem.Name = "FirstMenuItem"
-        '
-        'MenuItemB
-        '
-        Me.MenuItemB.Name = "MenuItemB"
-        '
         'ContentPanel
         '
         Me.ContentPanel.Name = "ContentPanel"
@@ -4485,10 +4455,6 @@ Partial Class GrdFrm
         'PanelLegend
         '
         Me.PanelLegend.Name = "PanelLegend"
-        '
-        'MenuItemTertiary
-        '
-        Me.MenuItemTertiary.Name = "MenuItemTertiary"
         '
         'NoteMenuItem
         '
@@ -4513,14 +4479,6 @@ Partial Class GrdFrm
         'MenuItem14
         '
         Me.MenuItem14.Name = "MenuItem14"
-        '
-        'MenuItemQuaternary
-        '
-        Me.MenuItemQuaternary.Name = "MenuItemQuaternary"
-        '
-        'MenuItemQuinary
-        '
-        Me.MenuItemQuinary.Name = "MenuItemQuinary"
         '
         'Sable
         '
