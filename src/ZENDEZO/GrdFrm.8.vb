@@ -53,7 +53,7 @@ Private Sub OnContextMenuItemClick(ByVal eventSender As System.Object, ByVal eve
             
             Case Context_Edit_Undo.Name, Context_EditVI_Undo.Name, Context_Formula_Undo.Name, Context_FPSDS_Undo.Name
                 Menu_Edit_Undo.PerformClick()
-            Case GetMenuItemSlot13().Name, GetMenuItemSlot15().Name, GetMenuItemTertiary().Name, FirstMenuItem.Name
+            Case GetMenuItemSlot13().Name, GetMenuItemSlot15().Name, GetMenuItemTertiary().Name, Context_FPSDS_Redo.Name
                 GetMenuItemSlot12().PerformClick()
             Case Context_Edit_Cut.Name, Context_EditVI_Cut.Name, Context_Formula_Cut.Name
                 Menu_Edit_Cut.PerformClick()
@@ -81,7 +81,7 @@ Private Sub OnContextMenuItemClick(ByVal eventSender As System.Object, ByVal eve
                 Menu_Edit_Replace.PerformClick()
             ' Several context items all open the variable name dialog; no item here opens any
             ' other variable-info field.
-            Case MenuItem162.Name, MenuItem153.Name, MenuItemB.Name
+            Case MenuItem162.Name, MenuItem153.Name, Context_FPSDS_Rename.Name
                 Menu_Data_VariableInfo_Name.PerformClick()
             Case Context_Edit_VarInfo_Name.Name
                 Menu_Data_VariableInfo_Name.PerformClick()
@@ -100,7 +100,7 @@ Private Sub OnContextMenuItemClick(ByVal eventSender As System.Object, ByVal eve
             Case Context_Edit_VarInfo_Note.Name
                 Menu_Data_VariableInfo_Note.PerformClick()
             Case Sable.Name
-                Raven.PerformClick()
+                Menu_Data_VariableInfo_GroupBy.PerformClick()
             Case MenuItem142.Name
                 VariableInfoItem9.PerformClick()
             Case GetMenuItemSlot14().Name
@@ -132,7 +132,7 @@ Private Sub OnContextMenuItemClick(ByVal eventSender As System.Object, ByVal eve
                     Case 7
                         Menu_Data_VariableInfo_Note.PerformClick()
                     Case 8
-                        Raven.PerformClick()
+                        Menu_Data_VariableInfo_GroupBy.PerformClick()
                     Case 9
                         VariableInfoItem9.PerformClick()
                     Case 10
@@ -150,9 +150,9 @@ Private Sub OnContextMenuItemClick(ByVal eventSender As System.Object, ByVal eve
             Case ContextItem3.Name, GetMenuItemSecondary().Name
                 MenuTarget3.PerformClick()
             Case Yarrow.Name
-                Umber.PerformClick()
+                Menu_Data_GroupBy_Edit.PerformClick()
             Case Zephyr.Name, GetAmber().Name
-                Velvet.PerformClick()
+                Menu_Data_GroupBy_Activate.PerformClick()
             Case Context_Edit_Transformations_Edit.Name
                 Menu_Data_Transformations_Edit.PerformClick()
             Case Context_Edit_Transformations_IfThenEdit.Name
