@@ -1,7 +1,8 @@
 ''' <summary>
 ''' The set-up the procedure and plot tests share: what the start sets, with an empty data window,
 ''' the report windows a run writes to, a procedure window's panel with every slot 0 (and a
-''' group-sequential design's), and the plot defaults the start sets.
+''' group-sequential design's, and the two-sample t test's with its data), and the plot defaults the
+''' start sets.
 ''' </summary>
 Friend Module ProcedureRun
 
@@ -57,6 +58,34 @@ Friend Module ProcedureRun
         Next
         panel.PanelObjects(63).V(0) = "1"
         panel.PanelObjects(121).V(0) = "2"
+        Return panel
+    End Function
+
+    ''' <summary>
+    ''' Procedure 414's data and panel: the data window emptied as the start leaves it, group 1 (4 to
+    ''' 8) and group 2 (1 to 5) typed into columns 1 and 2, the report windows, and the slots its
+    ''' panel (DialogLayoutBuilder, Case 414) fills and its entry reads: response column 1 grouped
+    ''' by column 2, 95% limits, alpha 0.05, the two-tailed choice, the statistics and t-test
+    ''' sections, no plots, the first entry of each number format list.
+    ''' </summary>
+    Friend Function TwoSampleTTestPanel() As ZENDEZO.PanelFrm
+        Dim grid As ZENDEZO.GrdFrm = StartWithEmptySheet()
+        For row As Integer = 0 To 4
+            grid.Sheet.SetValue(row, 0, CDbl(row + 4))
+            grid.Sheet.SetValue(row, 1, 1.0)
+            grid.Sheet.SetValue(row + 5, 0, CDbl(row + 1))
+            grid.Sheet.SetValue(row + 5, 1, 2.0)
+        Next
+        OpenReportWindows()
+        Dim panel As ZENDEZO.PanelFrm = NewPanel(156)
+        panel.PanelObjects(122).V(0) = ZENDEZO.Enums._InputType.RespColGrpCol
+        panel.PanelObjects(63).V(0) = "1"
+        panel.PanelObjects(126).V(0) = "2"
+        panel.PanelObjects(127).V(0) = 1
+        panel.PanelObjects(129).V(0) = 1
+        panel.PanelObjects(142).V(0) = "95"
+        panel.PanelObjects(70).V(0) = "0.05"
+        panel.PanelObjects(149).V(0) = "0.05"
         Return panel
     End Function
 

@@ -14,29 +14,7 @@ Public Class ProcedureTests
         ' of the difference Sqrt(2.5 * (1/5 + 1/5)) = 1, so t = (6 - 3) / 1 = 3 on 8 df. For even
         ' df, P(T > t) = 1/2 - 1/2 * Sqrt(1 - x) * (1 + x/2 + 3x^2/8 + 5x^3/16) with
         ' x = 8 / (8 + 9) = 0.470588: 1/2 - 1/2 * 0.727607 * 1.350910 = 0.0085.
-        ' What the start sets, with the data window emptied (the message table's texts, like all the
-        ' program's text, are blank here).
-        Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
-        For row As Integer = 0 To 4
-            grid.Sheet.SetValue(row, 0, CDbl(row + 4))
-            grid.Sheet.SetValue(row, 1, 1.0)
-            grid.Sheet.SetValue(row + 5, 0, CDbl(row + 1))
-            grid.Sheet.SetValue(row + 5, 1, 2.0)
-        Next
-        ProcedureRun.OpenReportWindows()
-
-        ' The slots procedure 414's panel (DialogLayoutBuilder, Case 414) fills and its entry reads:
-        ' response column 1 grouped by column 2, 95% limits, alpha 0.05, the two-tailed choice,
-        ' the statistics and t-test sections, no plots, the first entry of each number format list.
-        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(156)
-        panel.PanelObjects(122).V(0) = ZENDEZO.Enums._InputType.RespColGrpCol
-        panel.PanelObjects(63).V(0) = "1"
-        panel.PanelObjects(126).V(0) = "2"
-        panel.PanelObjects(127).V(0) = 1
-        panel.PanelObjects(129).V(0) = 1
-        panel.PanelObjects(142).V(0) = "95"
-        panel.PanelObjects(70).V(0) = "0.05"
-        panel.PanelObjects(149).V(0) = "0.05"
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.TwoSampleTTestPanel()
 
         Dim procId As Integer = 414
         Dim newProc As New TwoSampleReport

@@ -9,29 +9,10 @@ Public Class RunProcedureTests
     Public Sub RunDispatchesTheTwoSampleTTestAndGivesTheWindowBack()
         ' Group 1 holds 4 to 8 and group 2 holds 1 to 5: N 5, means 6 and 3, standard deviations
         ' 1.5811, t 3 on 8 df and the probability 0.0085 (worked out in ProcedureTests).
-        Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
-        For row As Integer = 0 To 4
-            grid.Sheet.SetValue(row, 0, CDbl(row + 4))
-            grid.Sheet.SetValue(row, 1, 1.0)
-            grid.Sheet.SetValue(row + 5, 0, CDbl(row + 1))
-            grid.Sheet.SetValue(row + 5, 1, 2.0)
-        Next
-        ProcedureRun.OpenReportWindows()
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.TwoSampleTTestPanel()
+        panel.ProcIdNum = 414
         ' The plain trial state, a fresh licence record's own, is one the licence check lets run.
         GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Trial
-
-        ' Procedure 414's panel as ProcedureTests fills it: response column 1 grouped by column 2,
-        ' 95% limits, alpha 0.05, the statistics and t-test sections.
-        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(156)
-        panel.ProcIdNum = 414
-        panel.PanelObjects(122).V(0) = ZENDEZO.Enums._InputType.RespColGrpCol
-        panel.PanelObjects(63).V(0) = "1"
-        panel.PanelObjects(126).V(0) = "2"
-        panel.PanelObjects(127).V(0) = 1
-        panel.PanelObjects(129).V(0) = 1
-        panel.PanelObjects(142).V(0) = "95"
-        panel.PanelObjects(70).V(0) = "0.05"
-        panel.PanelObjects(149).V(0) = "0.05"
 
         ' The report window's Load stops at HelpMenuHandlers.AttachMenuHandlers (a menu name kept in
         ' the blank string store); Mono then closes every form unless the application handles the
