@@ -10,7 +10,7 @@ Public Class DataDialogsTests
     ''' </summary>
     <Fact>
     Public Sub UndoAfterTypingGivesTheOldValueBack()
-        Dim grd As ZENDEZO.GrdFrm = NewDataFile()
+        Dim grd As ZENDEZO.GrdFrm = ProcedureRun.NewDataFile()
         TypeValue(grd, 1, 0, "3")
         TypeValue(grd, 1, 0, "42.5")
         Assert.Equal(42.5, CDbl(grd.Sheet.GetValue(1, 0)))
@@ -27,10 +27,7 @@ Public Class DataDialogsTests
     ''' </summary>
     <Fact>
     Public Sub DeletingAVariableMovesTheNextIntoItsPlaceAsOneUndoStep()
-        Dim grd As ZENDEZO.GrdFrm = NewDataFile()
-        ' The deleted cells are kept for the undo in the temporary folder.
-        GlobalSettings.YAxisLabel = IO.Path.GetTempPath()
-        Values.PrimaryText = Globalization.CultureInfo.CurrentCulture.TextInfo.ListSeparator
+        Dim grd As ZENDEZO.GrdFrm = ProcedureRun.NewDataFile()
         TypeValue(grd, 0, 1, "7")
         TypeValue(grd, 0, 2, "9")
         Dim steps As Integer = grd.PreviewSpread.UndoManager.UndoList.Count
@@ -46,19 +43,6 @@ Public Class DataDialogsTests
         Assert.IsType(Of ColumnFormatUndoAction)(grd.PreviewSpread.UndoManager.UndoList(steps))
         grd.Sheet.ClearRange(0, 0, grd.Sheet.RowCount, grd.Sheet.ColumnCount, True)
     End Sub
-
-    ''' <summary>
-    ''' The data window as a new data file opens it (File > New and the window's load reset it
-    ''' through ResetWorkbook): 5 variables and 10 rows, the size the start reads from the settings.
-    ''' </summary>
-    Private Shared Function NewDataFile() As ZENDEZO.GrdFrm
-        Dim grd As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
-        GlobalSettings.ChartHeight = 5
-        GlobalSettings.ChartLeft = 10
-        grd.ResetWorkbook()
-        grd.GrdFrmLoadedFlag = True
-        Return grd
-    End Function
 
     ''' <summary>Types text into a cell through the grid's editor and leaves the cell with Enter.</summary>
     Private Shared Sub TypeValue(ByVal grd As ZENDEZO.GrdFrm, ByVal row As Integer, ByVal column As Integer, ByVal text As String)

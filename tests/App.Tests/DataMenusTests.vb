@@ -58,24 +58,16 @@ Public Class DataMenusTests
     End Sub
 
     ''' <summary>
-    ''' The data window with a new sheet of 5 variables by 10 rows, emptied, its Load run as far as
-    ''' the hidden-store wall; variables 1 and 2 are named, and the sort keeps the cells it replaces
-    ''' for its undo in the temporary folder.
+    ''' The data window with a new data file (ProcedureRun.NewDataFile), its Load run as far as the
+    ''' hidden-store wall.
     ''' </summary>
     Private Shared Function LoadedDataWindow() As ZENDEZO.GrdFrm
-        Dim grd As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
-        GlobalSettings.ChartHeight = 5
-        GlobalSettings.ChartLeft = 10
-        grd.ResetWorkbook()
+        Dim grd As ZENDEZO.GrdFrm = ProcedureRun.NewDataFile()
         Try
             GetType(System.Windows.Forms.Form).GetMethod("OnLoad", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grd, {EventArgs.Empty})
         Catch wall As TargetInvocationException When TypeOf wall.InnerException Is MissingMemberException
         End Try
         grd.GrdFrmLoadedFlag = True
-        grd.Sheet.ClearRange(0, 0, grd.Sheet.RowCount, grd.Sheet.ColumnCount, True)
-        ProcDataHelpers.UpdateVariableCell(1, True, True, "X1", False, True)
-        ProcDataHelpers.UpdateVariableCell(2, True, True, "X2", False, True)
-        GlobalSettings.YAxisLabel = IO.Path.GetTempPath()
         Return grd
     End Function
 

@@ -7,7 +7,7 @@ Public Class DataToolsTests
 
     <Fact>
     Public Sub FillDialogFillsTheSelectedVariableWithASeries()
-        Dim grd As ZENDEZO.GrdFrm = NewSheet()
+        Dim grd As ZENDEZO.GrdFrm = ProcedureRun.NewDataFile()
         ' The user stands in variable 2, row 1, and chooses Data > Fill.
         grd.Sheet.SetActiveCell(0, 1)
         Dim target As String = Nothing
@@ -42,7 +42,7 @@ Public Class DataToolsTests
     ''' </summary>
     <Fact>
     Public Sub FillDialogCountsDownToTheStopAndCyclesARangeOfValues()
-        Dim grd As ZENDEZO.GrdFrm = NewSheet()
+        Dim grd As ZENDEZO.GrdFrm = ProcedureRun.NewDataFile()
         grd.Sheet.SetActiveCell(0, 3)
         RunFill(grd,
             Sub(d)
@@ -73,27 +73,6 @@ Public Class DataToolsTests
         Assert.Equal({1.0, 1.0, 1.5, 1.5, 2.0, 2.0, 1.0}, Column(grd, 4, 7))
         grd.Sheet.ClearRange(0, 0, grd.Sheet.RowCount, grd.Sheet.ColumnCount, True)
     End Sub
-
-    ''' <summary>
-    ''' A new 5-variable, 10-row sheet with its variables named X1 to X5. The start reads the size
-    ''' from the settings; the sheet's set-up names the variables from the string store and stops at
-    ''' the data window's images, which the blank store cannot name, so the test names them as a user
-    ''' would. The fill keeps the cells it replaces for its undo in the temporary folder.
-    ''' </summary>
-    Private Shared Function NewSheet() As ZENDEZO.GrdFrm
-        Dim grd As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
-        GlobalSettings.ChartHeight = 5
-        GlobalSettings.ChartLeft = 10
-        grd.ResetWorkbook()
-        grd.GrdFrmLoadedFlag = True
-        grd.Sheet.ClearRange(0, 0, grd.Sheet.RowCount, grd.Sheet.ColumnCount, True)
-        For i As Integer = 1 To 5
-            ProcDataHelpers.UpdateVariableCell(i, True, True, "X" & i, False, True)
-        Next
-        GlobalSettings.YAxisLabel = IO.Path.GetTempPath()
-        Values.PrimaryText = Globalization.CultureInfo.CurrentCulture.TextInfo.ListSeparator
-        Return grd
-    End Function
 
     ''' <summary>Data > Fill: the user sets the dialog's choices from row 1, presses OK, then Cancel.</summary>
     Private Shared Function RunFill(ByVal grd As ZENDEZO.GrdFrm, ByVal choose As Action(Of ZENDEZO.SpreadFillDataFrm)) As ZENDEZO.SpreadFillDataFrm

@@ -1,8 +1,8 @@
 ''' <summary>
-''' The set-up the procedure and plot tests share: what the start sets, with an empty data window,
-''' the report windows a run writes to, a procedure window's panel with every slot 0 (and a
-''' group-sequential design's, and the two-sample t test's with its data), and the plot defaults the
-''' start sets.
+''' The set-up the procedure, plot and data window tests share: what the start sets, with an empty
+''' data window or a new data file, the report windows a run writes to, a procedure window's panel
+''' with every slot 0 (and a group-sequential design's, and the two-sample t test's with its data),
+''' and the plot defaults the start sets.
 ''' </summary>
 Friend Module ProcedureRun
 
@@ -23,6 +23,28 @@ Friend Module ProcedureRun
         grid.WorkBooks_Init()
         grid.Sheet.ClearRange(0, 0, grid.Sheet.RowCount, grid.Sheet.ColumnCount, True)
         Return grid
+    End Function
+
+    ''' <summary>
+    ''' The data window as a new data file opens it (File > New and the window's load reset it
+    ''' through ResetWorkbook): 5 variables by 10 rows, the size the start reads from the settings,
+    ''' emptied and named X1 to X5 (the set-up names them from the blank store, so they are named
+    ''' here as a user would). An edit keeps the cells it replaces for its undo in the temporary
+    ''' folder, and lists are split at the culture's list separator, as the start sets them.
+    ''' </summary>
+    Friend Function NewDataFile() As ZENDEZO.GrdFrm
+        Dim grd As ZENDEZO.GrdFrm = StartWithEmptySheet()
+        GlobalSettings.ChartHeight = 5
+        GlobalSettings.ChartLeft = 10
+        grd.ResetWorkbook()
+        grd.GrdFrmLoadedFlag = True
+        grd.Sheet.ClearRange(0, 0, grd.Sheet.RowCount, grd.Sheet.ColumnCount, True)
+        For i As Integer = 1 To 5
+            ProcDataHelpers.UpdateVariableCell(i, True, True, "X" & i, False, True)
+        Next
+        GlobalSettings.YAxisLabel = IO.Path.GetTempPath()
+        Values.PrimaryText = Globalization.CultureInfo.CurrentCulture.TextInfo.ListSeparator
+        Return grd
     End Function
 
     ''' <summary>
