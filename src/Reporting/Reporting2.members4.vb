@@ -144,7 +144,15 @@ Partial Module Reporting2
         Dim IsScaled As Boolean
         Dim ScreenTwipsPerInchX As Single
         Dim ScreenTwipsPerInchY As Single
-        Dim PageWidth As Single
+        ''' <summary>
+        ''' The screen's pixels per inch under the name ComputeDivideRatios reads it by: the report
+        ''' window's fit modes scale each paper size, in inches, by it.
+        ''' </summary>
+        ReadOnly Property PageWidth As Single
+            Get
+                Return DpiX
+            End Get
+        End Property
         ReadOnly Property IsHighDpi As Boolean
             Get
                 Return IsScaled

@@ -129,7 +129,7 @@ Partial Public NotInheritable Class OutputFrm
         AddHandler MenuItemThree2.Click, AddressOf HelpMenuHandlers.OnHelpMenuItemClick
 
     End Sub
-    Private Sub OnRecentFilesOpening(ByVal sender As Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OnRecentFilesOpening(ByVal sender As Object, ByVal eventArgs As System.EventArgs) Handles Menu_File.DropDownOpening
 
         _outputFileHandler.RecentFilesMenuItem = OutputMenuItem
         _outputFileHandler.InitRecentFiles()
@@ -138,7 +138,10 @@ Partial Public NotInheritable Class OutputFrm
 
     End Sub
 
-    Private Sub OnMenuItemClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OnMenuItemClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CloseMenuItem.Click, OpenRecentItem.Click, FavoritesItem.Click, CurrentsItem.Click,
+            SaveItem.Click, PrintItem.Click, ExportItem.Click, MenuItem17.Click,
+            MenuItem18.Click, MenuItem04.Click, MenuItem05.Click, MenuItemEight.Click,
+            MenuItem01.Click, MenuItem02.Click, MenuItem03.Click
 
         ' Lets the menu close and the window repaint before the chosen action, which may be slow
         ' or open a dialog.
@@ -434,7 +437,7 @@ Partial Public NotInheritable Class OutputFrm
 
     End Sub
 
-    Private Sub OnViewMenuOpening(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OnViewMenuOpening(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Menu_View.DropDownOpening
 
         CopyItem().Checked = CInt(textControl1.ViewMode) = 512
         PasteItem().Checked = CInt(textControl1.ViewMode) = 256

@@ -9,7 +9,10 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class OutputFrm
     Inherits Form
 
-    Private Sub HandleViewMenuClick(sender As Object, e As EventArgs)
+    Private Sub HandleViewMenuClick(sender As Object, e As EventArgs) Handles CopyItem.Click, PasteItem.Click, SelectAllItem.Click, FindItem.Click,
+            UndoMenuItem.Click, ExportMenuItem.Click, MenuItemSix2.Click, MenuItemSeven.Click,
+            PrintAllMenuItem.Click, SettingsMenuItem.Click, MenuItemTwo2.Click, SaveMenuItem.Click,
+            PrintMenuItem.Click
 
         'Get the menu item that was clicked
         Dim nextItem As String = CType(sender, ToolStripMenuItem).Name
@@ -69,7 +72,7 @@ Partial Public NotInheritable Class OutputFrm
                 PageTree.CollapseAll()
         End Select
     End Sub
-    Private Sub UpdateZoomMenuChecks(sender As Object, e As EventArgs)
+    Private Sub UpdateZoomMenuChecks(sender As Object, e As EventArgs) Handles Menu_View_Zoom.DropDownOpening
 
         'Update the zoom checkmarks
 
@@ -81,7 +84,8 @@ Partial Public NotInheritable Class OutputFrm
         Menu_View_Zoom_150().Checked = (textControl1.ZoomFactor = 150)
         Menu_View_Zoom_200().Checked = (textControl1.ZoomFactor = 200)
     End Sub
-    Private Sub ApplyZoomSelection(sender As Object, e As EventArgs)
+    Private Sub ApplyZoomSelection(sender As Object, e As EventArgs) Handles Menu_View_Zoom_25.Click, Menu_View_Zoom_50.Click, Menu_View_Zoom_75.Click, Menu_View_Zoom_100.Click,
+            Menu_View_Zoom_125.Click, Menu_View_Zoom_150.Click, Menu_View_Zoom_200.Click
         'Updates zoom factor based on the menu that was clicked.
         Dim zoomString As String = CType(sender, ToolStripMenuItem).Text
         Dim stripText As String = StringTable.ReadString(29421)
@@ -91,7 +95,7 @@ Partial Public NotInheritable Class OutputFrm
         textControl1.ZoomFactor = CInt(zoomString)
         FormatComboBox.Text = CStr(textControl1.ZoomFactor)
     End Sub
-    Private Sub UpdateEditMenuState(sender As Object, e As EventArgs)
+    Private Sub UpdateEditMenuState(sender As Object, e As EventArgs) Handles Menu_Edit.DropDownOpening
         'Sets the enabled status of the various Edit menu commands.
         ZoomInItem().Enabled = textControl1.CanUndo
         ZoomOutItem().Enabled = textControl1.CanRedo
@@ -111,7 +115,7 @@ Partial Public NotInheritable Class OutputFrm
             Separator07.Visible = False
         End If
     End Sub
-    Private Sub UpdateEditMenuOnPopup(sender As Object, e As CancelEventArgs)
+    Private Sub UpdateEditMenuOnPopup(sender As Object, e As CancelEventArgs) Handles ContextMenuStrip1.Opening
         'Sets the enabled status of the various Edit menu commands when the edit menu is opened.
         MenuItem07.Enabled = textControl1.CanUndo
         MenuItem08.Enabled = textControl1.CanRedo
@@ -130,7 +134,12 @@ Partial Public NotInheritable Class OutputFrm
             Separator08.Visible = False
         End If
     End Sub
-    Private Sub HandleEditMenuClick(sender As Object, e As EventArgs)
+    Private Sub HandleEditMenuClick(sender As Object, e As EventArgs) Handles ZoomInItem.Click, MenuItem07.Click, ZoomOutItem.Click, MenuItem08.Click,
+            MenuItem06.Click, MenuItemThree.Click, FitWidthItem.Click, ContextMenu_Edit_Cut.Click,
+            FitPageItem.Click, ContextMenu_Edit_Copy.Click, ActualSizeItem.Click, ContextMenu_Edit_Paste.Click,
+            MenuItem09.Click, HelpItem.Click, AboutItem.Click, MenuItem11.Click,
+            PrintPreviewMenuItem.Click, MenuItem12.Click, ExitItem.Click, UndoItem.Click,
+            MenuItem14.Click
         'Edit menu commands - Actually performs the action.
         Dim nextItem As String = CType(sender, ToolStripMenuItem).Name
 
@@ -579,10 +588,10 @@ Partial Public NotInheritable Class OutputFrm
 
 
     End Sub
-    Private Sub OnActivatedFlag(sender As Object, e As EventArgs)
+    Private Sub OnActivatedFlag(sender As Object, e As EventArgs) Handles Me.Activated
         ToolTipHelper.OutputActive = True
     End Sub
-    Private Sub OnDeactivatedFlag(sender As Object, e As EventArgs)
+    Private Sub OnDeactivatedFlag(sender As Object, e As EventArgs) Handles Me.Deactivate
         ToolTipHelper.OutputActive = False
     End Sub
 End Class

@@ -130,7 +130,13 @@ Partial Public NotInheritable Class OutputFrm
         MainPanel = CType(panel, RenlevoControls.PanelNC)
     End Sub
 
-    Private Sub DispatchToolbarClick(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+    Private Sub DispatchToolbarClick(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles BtnNew.Click, BtnOpen.Click, SaveButton.Click, ClearButton.Click,
+            RefreshButton.Click, CopyButton.Click, ExportButton.Click, PrintButton.Click,
+            CloseButton.Click, SecondButton.Click, FourthButton.Click, ThirdButton.Click,
+            HelpButton.Click, OkButton.Click, ZoomButton.Click, ApplyButton.Click,
+            CancelButton.Click, BrowseButton.Click, InfoButton.Click, NewButton.Click,
+            NewButtonOrange.Click, BackButton.Click, Button01.Click, ButtonOne.Click,
+            ButtonTwo.Click
         Dim sname As String 'name of the sending button
         ' The sender must be a Button, or the cast throws. Buttons are matched by Name, the first
         ' matching Case wins, and an unmatched name does nothing.
@@ -219,13 +225,13 @@ Partial Public NotInheritable Class OutputFrm
 
     End Sub
 
-    Private Sub OnCollapseToggleClick(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OnCollapseToggleClick(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles FirstButton.Click
         ' Routes through the same menu item whose Checked state SetPanelExpanded keeps, so the
         ' toolbar and the menu share one path.
         UndoMenuItem.PerformClick()
     End Sub
 
-    Private Sub OnAuxiliaryToggleClick(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OnAuxiliaryToggleClick(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles AutoFitCheckBox.CheckedChanged
         ' Routes through the menu item whose Checked state SyncCheckBoxes keeps in step with the
         ' checkbox.
         GetMenuItem01().PerformClick()

@@ -2,9 +2,6 @@ Namespace ZENDEZO
 Partial Class OutputFrm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents menuViewFitToWidth As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents menuViewFitToWidthHeight As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents contextMenuEditShowBigPic As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents CurrentButton As RenlevoControls.DropDownButtonOrange
     Friend WithEvents viewLabel As RenlevoControls.LabelNC
     Friend WithEvents statusStrip As System.Windows.Forms.StatusStrip
@@ -49,8 +46,5 @@ Partial Class OutputFrm
     Friend WithEvents menuHelpContactUs As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents separatorMenuItem2 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents separatorBeforeExpandTreeview As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents menuViewExpandTreeview As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents menuViewCollapseTreeview As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents menuFileOutputToGallery As System.Windows.Forms.ToolStripMenuItem
 End Class
 End Namespace

@@ -78,19 +78,19 @@ Partial Public NotInheritable Class OutputFrm
     End Sub
 #End Region
 
-    Private Sub OnZoomPlusMouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnZoomPlusMouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles SettingsButton.MouseLeave
         SettingsButton.BackgroundImage = Reporting.ImageFactory.ScaleImage(Reporting.ImageResources.Zoom_Plus_Gold, 1.0, True)
     End Sub
-    Private Sub OnZoomPlusMouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnZoomPlusMouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles SettingsButton.MouseEnter
         SettingsButton.BackgroundImage = Reporting.ImageFactory.ScaleImage(Reporting.ImageResources.Zoom_Plus_White, 1.0, True)
     End Sub
-    Private Sub OnZoomPlusMouseUp(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnZoomPlusMouseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles SettingsButton.MouseUp
         SettingsButton.BackgroundImage = Reporting.ImageFactory.ScaleImage(Reporting.ImageResources.Zoom_Plus_Gold, 1.0, True)
         StopWatch.Stop()
         TimeFlag = False
     End Sub
 
-    Private Sub OnZoomPlusMouseDown(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnZoomPlusMouseDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles SettingsButton.MouseDown
 
         TimeFlag = True
         SettingsButton.BackgroundImage = Reporting.ImageFactory.ScaleImage(Reporting.ImageResources.Zoom_Plus_Red, 1.0, True)
@@ -138,20 +138,20 @@ Partial Public NotInheritable Class OutputFrm
         Loop
 
     End Sub
-    Private Sub OnZoomMinusMouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnZoomMinusMouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles NavButton.MouseLeave
         NavButton.BackgroundImage = Reporting.ImageFactory.ScaleImage(Reporting.ImageResources.Zoom_Minus_Gold, 1.0, True)
     End Sub
-    Private Sub OnZoomMinusMouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnZoomMinusMouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles NavButton.MouseEnter
         NavButton.BackgroundImage = Reporting.ImageFactory.ScaleImage(Reporting.ImageResources.Zoom_Minus_White, 1.0, True)
     End Sub
-    Private Sub OnZoomMinusMouseUp(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnZoomMinusMouseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles NavButton.MouseUp
         NavButton.BackgroundImage = Reporting.ImageFactory.ScaleImage(Reporting.ImageResources.Zoom_Minus_Gold, 1.0, True)
         StopWatch.Stop()
         TimeFlag = False
     End Sub
 
 
-    Private Sub OnZoomMinusMouseDown(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnZoomMinusMouseDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles NavButton.MouseDown
 
         TimeFlag = True
         NavButton.BackgroundImage = Reporting.ImageFactory.ScaleImage(Reporting.ImageResources.Zoom_Minus_Red, 1.0, True)
@@ -195,17 +195,17 @@ Partial Public NotInheritable Class OutputFrm
         Loop
 
     End Sub
-    Private Sub OnPageFitKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub OnPageFitKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles FormatComboBox.KeyPress
 
         If e.KeyChar = Chr(13) Then SetPageFitState(_PageFit.Normal, True)
 
     End Sub
-    Private Sub OnZoomComboLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnZoomComboLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FormatComboBox.Leave
 
         If FormatComboBox.Focused = True Then SetPageFitState(_PageFit.Normal, True)
 
     End Sub
-    Private Sub OnZoomUpDownValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnZoomUpDownValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ZoomTrackBar.ValueChanged
         If ZoomTrackBar.Focused = True Then
             Dim ZoomFac As Integer
             If ZoomTrackBar.Value <= 1000 Then
@@ -581,10 +581,10 @@ Exits:
 
     End Sub
 
-    Private Sub OnTreeMenuClosed(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnTreeMenuClosed(ByVal sender As Object, ByVal e As EventArgs) Handles PageContextMenu.Closed
         PageContextMenu.Close()
     End Sub
-    Private Sub OnTreeMouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub OnTreeMouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles PageTree.MouseDown
 
         PageContextMenu.Close()
 
@@ -614,7 +614,7 @@ Exits:
 
         End If
     End Sub
-    Private Sub OnTreeAfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs)
+    Private Sub OnTreeAfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles PageTree.AfterSelect
 
         Dim q = textControl1.Focus()
 

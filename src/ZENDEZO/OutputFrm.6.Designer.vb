@@ -4,37 +4,22 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class OutputFrm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents menuFileAutoAddToGallery As ToolStripMenuItem
     Friend WithEvents separatorMenuItem7 As ToolStripSeparator
-    Friend WithEvents menuFileClear As ToolStripMenuItem
     Friend WithEvents separatorMenuItem9 As ToolStripSeparator
-    Friend WithEvents menuFileCloseWindow As ToolStripMenuItem
     Friend WithEvents menuEditFont As ToolStripMenuItem
     Friend WithEvents separatorMenuItem10 As ToolStripSeparator
-    Friend WithEvents menuFileNewWindow As ToolStripMenuItem
     Private WithEvents separator4 As ToolStripSeparator
     Private WithEvents separator6 As ToolStripSeparator
     Friend WithEvents separatorMenuItem8 As ToolStripSeparator
     Friend WithEvents separatorMenuItem11 As ToolStripSeparator
-    Friend WithEvents menuEditShowBigPic As ToolStripMenuItem
-    Private WithEvents contextMenuEditUndo As ToolStripMenuItem
-    Private WithEvents contextMenuEditRedo As ToolStripMenuItem
     Friend WithEvents separator3 As ToolStripSeparator
     Private WithEvents separator7 As ToolStripSeparator
     Private WithEvents separator8 As ToolStripSeparator
-    Friend WithEvents contextMenuEditFont As ToolStripMenuItem
     Friend WithEvents separator9 As ToolStripSeparator
     Private WithEvents contextMenuEditDelete As ToolStripMenuItem
-    Private WithEvents contextMenuEditSelectAll As ToolStripMenuItem
-    Friend WithEvents contextMenuEditInsertBreak As ToolStripMenuItem
     Private WithEvents separator10 As ToolStripSeparator
     Private WithEvents contextMenuEditFind As ToolStripMenuItem
-    Private WithEvents contextMenuEditReplace As ToolStripMenuItem
     Friend WithEvents separatorMenuItem12 As ToolStripSeparator
-    Friend WithEvents contextMenuTreeViewExpandHeadings As ToolStripMenuItem
-    Friend WithEvents contextMenuTreeViewCollapseHeadings As ToolStripMenuItem
-    Friend WithEvents menuFilePageSetup As ToolStripMenuItem
-    Friend WithEvents menuFileCreatePageBreaks As ToolStripMenuItem
     Public WithEvents Menu_Tools As ToolStripMenuItem
     Public WithEvents Menu_Tools_Calculators As ToolStripMenuItem
     Public WithEvents P_072_ProbCalc As ToolStripMenuItem

@@ -19,33 +19,14 @@ Partial Public NotInheritable Class OutputFrm
     Public WithEvents Window_Output As ToolStripMenuItem
     Public WithEvents Window_Gallery As ToolStripMenuItem
     Public WithEvents DataSheet As ToolStripMenuItem
-    Friend WithEvents Menu_File_Save As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_File_SaveAs As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_File_Export As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents menuItem6 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents Menu_File_OutputOptions As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_File_PrintPreview As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_File_Print As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents menuItem10 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents Menu_Edit As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_Edit_Undo As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_Edit_Redo As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents menuItem4 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents Menu_Edit_Cut As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_Edit_Copy As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_Edit_Paste As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents menuItem9 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents Menu_Edit_Delete As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_Edit_SelectAll As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents menuItem13 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents Menu_Edit_Find As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_Edit_Replace As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Menu_View As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_View_Normal As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_View_PageLayout As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents menuItem8 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents Menu_View_StatusBar As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_View_HorizontalRuler As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents menuItem19 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents Menu_View_Zoom As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Menu_View_Zoom_25 As System.Windows.Forms.ToolStripMenuItem
@@ -55,14 +36,12 @@ Partial Public NotInheritable Class OutputFrm
     Friend WithEvents Menu_View_Zoom_125 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Menu_View_Zoom_150 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Menu_View_Zoom_200 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_File_OpenInNewWindow As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents toolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents Menu_File_Exit As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ContextMenu_Edit As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents ContextMenu_Edit_Cut As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ContextMenu_Edit_Copy As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ContextMenu_Edit_Paste As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_File_Recent As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolBarPanel As RenlevoControls.PanelNC
     Friend WithEvents SaveButton As RenlevoControls.ButtonOrange
     Friend WithEvents PrintButton As RenlevoControls.ButtonOrange
@@ -91,24 +70,13 @@ Partial Public NotInheritable Class OutputFrm
     Friend WithEvents ZoomPercentBox1 As RenlevoControls.ComboBoxNC
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents PageLabel As RenlevoControls.LabelNC
-    Friend WithEvents Menu_View_PrevPage As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_View_NextPage As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents Menu_View_NavPane As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_Edit_InsertBreak As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents FillWindowBothButton As RenlevoControls.ButtonOrange
-    Friend WithEvents ContextMenu_TreeView As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents ContextMenu_TreeView_GotoLocation As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ContextMenu_TreeView_CopySection As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ContextMenu_TreeView_DeleteSection As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Timer2 As System.Windows.Forms.Timer
     Friend WithEvents Timer3 As System.Windows.Forms.Timer
-    Friend WithEvents ContextMenu_TreeView_CutSection As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SendtoCollectionButton As RenlevoControls.ButtonOrange
     Friend WithEvents AutoAddChkBox As RenlevoControls.CheckBoxNC
-    Friend WithEvents Menu_File_Open As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents OutputWindowButton As RenlevoControls.ButtonOrange
-    Friend WithEvents Menu_View_ToolBar As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Panel12 As RenlevoControls.PanelNC
     Friend WithEvents Panel_SeparatorTop As RenlevoControls.PanelNC
     Friend WithEvents PanelNC224 As RenlevoControls.PanelNC
@@ -125,11 +93,7 @@ Partial Public NotInheritable Class OutputFrm
     Friend WithEvents Panel2 As RenlevoControls.PanelNC
     Friend WithEvents Panel3 As RenlevoControls.PanelNC
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents Menu_View_Maintain As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_View_FittoWidth As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_View_FittoWidthHeight As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Panel10 As RenlevoControls.PanelNC
-    Friend WithEvents ContextMenu_Edit_ShowBigPic As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ProgressPanel As RenlevoControls.PanelNC
     Friend WithEvents ViewPageLayoutButton As RenlevoControls.ButtonOrange
     Friend WithEvents ViewContinuousButton As RenlevoControls.ButtonOrange
@@ -150,43 +114,25 @@ Partial Public NotInheritable Class OutputFrm
     Friend WithEvents Menu_Help_ContactUs As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents Menu_View_ExpandTreeview As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_View_CollapseTreeview As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_File_OutputToGallery As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_File_AutoAddToGallery As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem7 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents LabelNC2 As RenlevoControls.LabelNC
     Friend WithEvents OutputCollectionButton As RenlevoControls.ButtonOrange
-    Friend WithEvents Menu_File_Clear As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem9 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents Menu_File_CloseWindow As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Menu_Edit_Font As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem10 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents Menu_File_NewWindow As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents PanelNC1 As RenlevoControls.PanelNC
     Friend WithEvents ToolStripMenuItem8 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripMenuItem11 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents Menu_Edit_ShowBigPic As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ContextMenu_Edit_Undo As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ContextMenu_Edit_Redo As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents ContextMenu_Edit_Font As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ContextMenu_Edit_Delete As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ContextMenu_Edit_SelectAll As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ContextMenu_Edit_InsertBreak As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ContextMenu_Edit_Find As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ContextMenu_Edit_Replace As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem12 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents ContextMenu_TreeView_ExpandHeadings As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ContextMenu_TreeView_CollapseHeadings As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_File_PageSetup As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_File_CreatePageBreaks As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PanelNC2 As RenlevoControls.PanelNC
     Friend WithEvents ToolStripMenuItem71 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents P_139_SurvParmConvTool_1 As System.Windows.Forms.ToolStripMenuItem
@@ -483,9 +429,6 @@ Partial Public NotInheritable Class OutputFrm
         Me.DetailPanel = New RenlevoControls.PanelNC()
         Me.PrintAllMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SettingsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.menuViewFitToWidth = New System.Windows.Forms.ToolStripMenuItem()
-        Me.menuViewFitToWidthHeight = New System.Windows.Forms.ToolStripMenuItem()
-        Me.contextMenuEditShowBigPic = New System.Windows.Forms.ToolStripMenuItem()
         Me.CurrentButton = New RenlevoControls.DropDownButtonOrange()
         Me.viewLabel = New RenlevoControls.LabelNC()
         Me.statusStrip = New System.Windows.Forms.StatusStrip()
@@ -530,40 +473,22 @@ Partial Public NotInheritable Class OutputFrm
         Me.menuHelpContactUs = New System.Windows.Forms.ToolStripMenuItem()
         Me.separatorMenuItem2 = New System.Windows.Forms.ToolStripSeparator()
         Me.separatorBeforeExpandTreeview = New System.Windows.Forms.ToolStripSeparator()
-        Me.menuViewExpandTreeview = New System.Windows.Forms.ToolStripMenuItem()
-        Me.menuViewCollapseTreeview = New System.Windows.Forms.ToolStripMenuItem()
-        Me.menuFileOutputToGallery = New System.Windows.Forms.ToolStripMenuItem()
-        Me.menuFileAutoAddToGallery = New System.Windows.Forms.ToolStripMenuItem()
         Me.separatorMenuItem7 = New System.Windows.Forms.ToolStripSeparator()
-        Me.menuFileClear = New System.Windows.Forms.ToolStripMenuItem()
         Me.separatorMenuItem9 = New System.Windows.Forms.ToolStripSeparator()
-        Me.menuFileCloseWindow = New System.Windows.Forms.ToolStripMenuItem()
         Me.menuEditFont = New System.Windows.Forms.ToolStripMenuItem()
         Me.separatorMenuItem10 = New System.Windows.Forms.ToolStripSeparator()
-        Me.menuFileNewWindow = New System.Windows.Forms.ToolStripMenuItem()
         Me.separator4 = New System.Windows.Forms.ToolStripSeparator()
         Me.separator6 = New System.Windows.Forms.ToolStripSeparator()
         Me.separatorMenuItem8 = New System.Windows.Forms.ToolStripSeparator()
         Me.separatorMenuItem11 = New System.Windows.Forms.ToolStripSeparator()
-        Me.menuEditShowBigPic = New System.Windows.Forms.ToolStripMenuItem()
-        Me.contextMenuEditUndo = New System.Windows.Forms.ToolStripMenuItem()
-        Me.contextMenuEditRedo = New System.Windows.Forms.ToolStripMenuItem()
         Me.separator3 = New System.Windows.Forms.ToolStripSeparator()
         Me.separator7 = New System.Windows.Forms.ToolStripSeparator()
         Me.separator8 = New System.Windows.Forms.ToolStripSeparator()
-        Me.contextMenuEditFont = New System.Windows.Forms.ToolStripMenuItem()
         Me.separator9 = New System.Windows.Forms.ToolStripSeparator()
         Me.contextMenuEditDelete = New System.Windows.Forms.ToolStripMenuItem()
-        Me.contextMenuEditSelectAll = New System.Windows.Forms.ToolStripMenuItem()
-        Me.contextMenuEditInsertBreak = New System.Windows.Forms.ToolStripMenuItem()
         Me.separator10 = New System.Windows.Forms.ToolStripSeparator()
         Me.contextMenuEditFind = New System.Windows.Forms.ToolStripMenuItem()
-        Me.contextMenuEditReplace = New System.Windows.Forms.ToolStripMenuItem()
         Me.separatorMenuItem12 = New System.Windows.Forms.ToolStripSeparator()
-        Me.contextMenuTreeViewExpandHeadings = New System.Windows.Forms.ToolStripMenuItem()
-        Me.contextMenuTreeViewCollapseHeadings = New System.Windows.Forms.ToolStripMenuItem()
-        Me.menuFilePageSetup = New System.Windows.Forms.ToolStripMenuItem()
-        Me.menuFileCreatePageBreaks = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Tools = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Tools_Calculators = New System.Windows.Forms.ToolStripMenuItem()
         Me.P_072_ProbCalc = New System.Windows.Forms.ToolStripMenuItem()
@@ -625,33 +550,14 @@ Partial Public NotInheritable Class OutputFrm
         Me.P_511_RandLists_3 = New System.Windows.Forms.ToolStripMenuItem()
         Me.menuStrip1 = New System.Windows.Forms.MenuStrip()
         Me.Menu_File = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_File_Save = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_File_SaveAs = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_File_Export = New System.Windows.Forms.ToolStripMenuItem()
         Me.menuItem6 = New System.Windows.Forms.ToolStripSeparator()
-        Me.Menu_File_OutputOptions = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_File_PrintPreview = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_File_Print = New System.Windows.Forms.ToolStripMenuItem()
         Me.menuItem10 = New System.Windows.Forms.ToolStripSeparator()
         Me.Menu_Edit = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_Edit_Undo = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_Edit_Redo = New System.Windows.Forms.ToolStripMenuItem()
         Me.menuItem4 = New System.Windows.Forms.ToolStripSeparator()
-        Me.Menu_Edit_Cut = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_Edit_Copy = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_Edit_Paste = New System.Windows.Forms.ToolStripMenuItem()
         Me.menuItem9 = New System.Windows.Forms.ToolStripSeparator()
-        Me.Menu_Edit_Delete = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_Edit_SelectAll = New System.Windows.Forms.ToolStripMenuItem()
         Me.menuItem13 = New System.Windows.Forms.ToolStripSeparator()
-        Me.Menu_Edit_Find = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_Edit_Replace = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_View = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_View_Normal = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_View_PageLayout = New System.Windows.Forms.ToolStripMenuItem()
         Me.menuItem8 = New System.Windows.Forms.ToolStripSeparator()
-        Me.Menu_View_StatusBar = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_View_HorizontalRuler = New System.Windows.Forms.ToolStripMenuItem()
         Me.menuItem19 = New System.Windows.Forms.ToolStripSeparator()
         Me.Menu_View_Zoom = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_View_Zoom_25 = New System.Windows.Forms.ToolStripMenuItem()
@@ -661,14 +567,12 @@ Partial Public NotInheritable Class OutputFrm
         Me.Menu_View_Zoom_125 = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_View_Zoom_150 = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_View_Zoom_200 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_File_OpenInNewWindow = New System.Windows.Forms.ToolStripMenuItem()
         Me.toolStripMenuItem1 = New System.Windows.Forms.ToolStripSeparator()
         Me.Menu_File_Exit = New System.Windows.Forms.ToolStripMenuItem()
         Me.ContextMenu_Edit = New System.Windows.Forms.ContextMenuStrip(Me._components)
         Me.ContextMenu_Edit_Cut = New System.Windows.Forms.ToolStripMenuItem()
         Me.ContextMenu_Edit_Copy = New System.Windows.Forms.ToolStripMenuItem()
         Me.ContextMenu_Edit_Paste = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_File_Recent = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolBarPanel = New RenlevoControls.PanelNC()
         Me.SaveButton = New RenlevoControls.ButtonOrange()
         Me.PrintButton = New RenlevoControls.ButtonOrange()
@@ -697,24 +601,13 @@ Partial Public NotInheritable Class OutputFrm
         Me.ZoomPercentBox1 = New RenlevoControls.ComboBoxNC()
         Me.Timer1 = New System.Windows.Forms.Timer(Me._components)
         Me.PageLabel = New RenlevoControls.LabelNC()
-        Me.Menu_View_PrevPage = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_View_NextPage = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator5 = New System.Windows.Forms.ToolStripSeparator()
-        Me.Menu_View_NavPane = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_Edit_InsertBreak = New System.Windows.Forms.ToolStripMenuItem()
         Me.FillWindowBothButton = New RenlevoControls.ButtonOrange()
-        Me.ContextMenu_TreeView = New System.Windows.Forms.ContextMenuStrip(Me._components)
-        Me.ContextMenu_TreeView_GotoLocation = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ContextMenu_TreeView_CopySection = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ContextMenu_TreeView_DeleteSection = New System.Windows.Forms.ToolStripMenuItem()
         Me.Timer2 = New System.Windows.Forms.Timer(Me._components)
         Me.Timer3 = New System.Windows.Forms.Timer(Me._components)
-        Me.ContextMenu_TreeView_CutSection = New System.Windows.Forms.ToolStripMenuItem()
         Me.SendtoCollectionButton = New RenlevoControls.ButtonOrange()
         Me.AutoAddChkBox = New RenlevoControls.CheckBoxNC()
-        Me.Menu_File_Open = New System.Windows.Forms.ToolStripMenuItem()
         Me.OutputWindowButton = New RenlevoControls.ButtonOrange()
-        Me.Menu_View_ToolBar = New System.Windows.Forms.ToolStripMenuItem()
         Me.Panel12 = New RenlevoControls.PanelNC()
         Me.Panel_SeparatorTop = New RenlevoControls.PanelNC()
         Me.PanelNC224 = New RenlevoControls.PanelNC()
@@ -731,11 +624,7 @@ Partial Public NotInheritable Class OutputFrm
         Me.Panel2 = New RenlevoControls.PanelNC()
         Me.Panel3 = New RenlevoControls.PanelNC()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
-        Me.Menu_View_Maintain = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_View_FittoWidth = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_View_FittoWidthHeight = New System.Windows.Forms.ToolStripMenuItem()
         Me.Panel10 = New RenlevoControls.PanelNC()
-        Me.ContextMenu_Edit_ShowBigPic = New System.Windows.Forms.ToolStripMenuItem()
         Me.ProgressPanel = New RenlevoControls.PanelNC()
         Me.ViewPageLayoutButton = New RenlevoControls.ButtonOrange()
         Me.ViewContinuousButton = New RenlevoControls.ButtonOrange()
@@ -756,43 +645,25 @@ Partial Public NotInheritable Class OutputFrm
         Me.Menu_Help_ContactUs = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripMenuItem6 = New System.Windows.Forms.ToolStripSeparator()
-        Me.Menu_View_ExpandTreeview = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_View_CollapseTreeview = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_File_OutputToGallery = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_File_AutoAddToGallery = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem7 = New System.Windows.Forms.ToolStripSeparator()
         Me.LabelNC2 = New RenlevoControls.LabelNC()
         Me.OutputCollectionButton = New RenlevoControls.ButtonOrange()
-        Me.Menu_File_Clear = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem9 = New System.Windows.Forms.ToolStripSeparator()
-        Me.Menu_File_CloseWindow = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Edit_Font = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem10 = New System.Windows.Forms.ToolStripSeparator()
-        Me.Menu_File_NewWindow = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator4 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripSeparator6 = New System.Windows.Forms.ToolStripSeparator()
         Me.PanelNC1 = New RenlevoControls.PanelNC()
         Me.ToolStripMenuItem8 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripMenuItem11 = New System.Windows.Forms.ToolStripSeparator()
-        Me.Menu_Edit_ShowBigPic = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ContextMenu_Edit_Undo = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ContextMenu_Edit_Redo = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripSeparator7 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripSeparator8 = New System.Windows.Forms.ToolStripSeparator()
-        Me.ContextMenu_Edit_Font = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator9 = New System.Windows.Forms.ToolStripSeparator()
         Me.ContextMenu_Edit_Delete = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ContextMenu_Edit_SelectAll = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ContextMenu_Edit_InsertBreak = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator10 = New System.Windows.Forms.ToolStripSeparator()
         Me.ContextMenu_Edit_Find = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ContextMenu_Edit_Replace = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem12 = New System.Windows.Forms.ToolStripSeparator()
-        Me.ContextMenu_TreeView_ExpandHeadings = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ContextMenu_TreeView_CollapseHeadings = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_File_PageSetup = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_File_CreatePageBreaks = New System.Windows.Forms.ToolStripMenuItem()
         Me.PanelNC2 = New RenlevoControls.PanelNC()
         Me.ToolStripMenuItem71 = New System.Windows.Forms.ToolStripSeparator()
         Me.P_139_SurvParmConvTool_1 = New System.Windows.Forms.ToolStripMenuItem()
@@ -853,20 +724,9 @@ Partial Public NotInheritable Class OutputFrm
         Me.ExportToRMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.P_140_DataEntrySearch_3 = New System.Windows.Forms.ToolStripMenuItem()
         Me.DataEntrySeparator = New System.Windows.Forms.ToolStripSeparator()
-        Me.menuViewZoom25 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.menuViewZoom50 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.menuViewZoom75 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.menuViewZoom100 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.menuViewZoom125 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.menuViewZoom150 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.menuViewZoom200 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.menuFileOpenInNewWindow = New System.Windows.Forms.ToolStripMenuItem()
         Me.separatorMenuFileOpenInNewWindow = New System.Windows.Forms.ToolStripSeparator()
         Me.menuFileExit = New System.Windows.Forms.ToolStripMenuItem()
         Me.contextMenuEdit = New System.Windows.Forms.ContextMenuStrip(Me._components)
-        Me.contextMenuEditCut = New System.Windows.Forms.ToolStripMenuItem()
-        Me.contextMenuEditCopy = New System.Windows.Forms.ToolStripMenuItem()
-        Me.contextMenuEditPaste = New System.Windows.Forms.ToolStripMenuItem()
         Me.PanelTwo = New RenlevoControls.PanelNC()
         Me.MenuItemThree2 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItemFour2 = New System.Windows.Forms.ToolStripMenuItem()
@@ -952,7 +812,6 @@ Partial Public NotInheritable Class OutputFrm
         '
         'ViewMenu
         '
-        Me.ViewMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ViewMenuItem})
         Me.ViewMenu.Name = "ViewMenu"
         '
         'ZoomInItem
@@ -1082,6 +941,9 @@ Partial Public NotInheritable Class OutputFrm
         'ZoomTrackBar
         '
         Me.ZoomTrackBar.Name = "ZoomTrackBar"
+        Me.ZoomTrackBar.Minimum = 100
+        Me.ZoomTrackBar.Maximum = 1900
+        Me.ZoomTrackBar.Value = 1000
         '
         'ToolPanel
         '
@@ -1136,6 +998,7 @@ Partial Public NotInheritable Class OutputFrm
         'textControl1
         '
         Me.textControl1.Name = "textControl1"
+        Me.textControl1.ContextMenuStrip = Me.ContextMenuStrip1
         '
         'SaveMenuItem
         '
@@ -1168,6 +1031,7 @@ Partial Public NotInheritable Class OutputFrm
         'PageContextMenu
         '
         Me.PageContextMenu.Name = "PageContextMenu"
+        Me.PageContextMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ZoomMenuItem, Me.CopyMenuItem, Me.ViewMenuItem, Me.HelpMenuItem, Me.MenuItem15, Me.MenuItem16})
         '
         'ZoomMenuItem
         '
@@ -1273,18 +1137,6 @@ Partial Public NotInheritable Class OutputFrm
         '
         Me.SettingsMenuItem.Name = "SettingsMenuItem"
         '
-        'menuViewFitToWidth
-        '
-        Me.menuViewFitToWidth.Name = "menuViewFitToWidth"
-        '
-        'menuViewFitToWidthHeight
-        '
-        Me.menuViewFitToWidthHeight.Name = "menuViewFitToWidthHeight"
-        '
-        'contextMenuEditShowBigPic
-        '
-        Me.contextMenuEditShowBigPic.Name = "contextMenuEditShowBigPic"
-        '
         'CurrentButton
         '
         Me.CurrentButton.Name = "CurrentButton"
@@ -1311,7 +1163,7 @@ Partial Public NotInheritable Class OutputFrm
         '
         'Menu_Help
         '
-        Me.Menu_Help.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Help_OutputHelp, Me.Menu_Help_MoreHelp, Me.Menu_Help_Support, Me.Menu_Help_Citation, Me.Menu_Help_About, Me.Menu_Help_LicenseKey, Me.Menu_Help_Updates, Me.Menu_Help_PurchaseInfo, Me.menuHelpContactUs, Me.Menu_Help_DemoVideo, Me.Menu_Help_FeaturesVideo, Me.menuHelpVideosOutputWindow, Me.menuHelpVideosGettingStarted, Me.menuHelpVideosAllVideos, Me.menuHelpGettingStartedWindow, Me.Menu_Help_ContactUs, Me.Menu_Help_Videos_OutputWindow, Me.Menu_Help_Videos_GettingStarted, Me.Menu_Help_Videos_AllVideos, Me.Menu_Help_GettingStartedWindow, Me.Menu_Help_SeeExamples})
+        Me.Menu_Help.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Help_OutputHelp, Me.MenuItemThree2, Me.Menu_Help_MoreHelp, Me.Menu_Help_Support, Me.Menu_Help_Citation, Me.Menu_Help_About, Me.Menu_Help_LicenseKey, Me.Menu_Help_Updates, Me.Menu_Help_PurchaseInfo, Me.menuHelpContactUs, Me.Menu_Help_DemoVideo, Me.Menu_Help_FeaturesVideo, Me.menuHelpVideosOutputWindow, Me.menuHelpVideosGettingStarted, Me.menuHelpVideosAllVideos, Me.menuHelpGettingStartedWindow, Me.Menu_Help_ContactUs, Me.Menu_Help_Videos_OutputWindow, Me.Menu_Help_Videos_GettingStarted, Me.Menu_Help_Videos_AllVideos, Me.Menu_Help_GettingStartedWindow, Me.Menu_Help_SeeExamples})
         Me.Menu_Help.Name = "Menu_Help"
         '
         'Menu_Help_OutputHelp
@@ -1463,37 +1315,13 @@ Partial Public NotInheritable Class OutputFrm
         '
         Me.separatorBeforeExpandTreeview.Name = "separatorBeforeExpandTreeview"
         '
-        'menuViewExpandTreeview
-        '
-        Me.menuViewExpandTreeview.Name = "menuViewExpandTreeview"
-        '
-        'menuViewCollapseTreeview
-        '
-        Me.menuViewCollapseTreeview.Name = "menuViewCollapseTreeview"
-        '
-        'menuFileOutputToGallery
-        '
-        Me.menuFileOutputToGallery.Name = "menuFileOutputToGallery"
-        '
-        'menuFileAutoAddToGallery
-        '
-        Me.menuFileAutoAddToGallery.Name = "menuFileAutoAddToGallery"
-        '
         'separatorMenuItem7
         '
         Me.separatorMenuItem7.Name = "separatorMenuItem7"
         '
-        'menuFileClear
-        '
-        Me.menuFileClear.Name = "menuFileClear"
-        '
         'separatorMenuItem9
         '
         Me.separatorMenuItem9.Name = "separatorMenuItem9"
-        '
-        'menuFileCloseWindow
-        '
-        Me.menuFileCloseWindow.Name = "menuFileCloseWindow"
         '
         'menuEditFont
         '
@@ -1502,10 +1330,6 @@ Partial Public NotInheritable Class OutputFrm
         'separatorMenuItem10
         '
         Me.separatorMenuItem10.Name = "separatorMenuItem10"
-        '
-        'menuFileNewWindow
-        '
-        Me.menuFileNewWindow.Name = "menuFileNewWindow"
         '
         'separator4
         '
@@ -1523,18 +1347,6 @@ Partial Public NotInheritable Class OutputFrm
         '
         Me.separatorMenuItem11.Name = "separatorMenuItem11"
         '
-        'menuEditShowBigPic
-        '
-        Me.menuEditShowBigPic.Name = "menuEditShowBigPic"
-        '
-        'contextMenuEditUndo
-        '
-        Me.contextMenuEditUndo.Name = "contextMenuEditUndo"
-        '
-        'contextMenuEditRedo
-        '
-        Me.contextMenuEditRedo.Name = "contextMenuEditRedo"
-        '
         'separator3
         '
         Me.separator3.Name = "separator3"
@@ -1547,10 +1359,6 @@ Partial Public NotInheritable Class OutputFrm
         '
         Me.separator8.Name = "separator8"
         '
-        'contextMenuEditFont
-        '
-        Me.contextMenuEditFont.Name = "contextMenuEditFont"
-        '
         'separator9
         '
         Me.separator9.Name = "separator9"
@@ -1558,14 +1366,6 @@ Partial Public NotInheritable Class OutputFrm
         'contextMenuEditDelete
         '
         Me.contextMenuEditDelete.Name = "contextMenuEditDelete"
-        '
-        'contextMenuEditSelectAll
-        '
-        Me.contextMenuEditSelectAll.Name = "contextMenuEditSelectAll"
-        '
-        'contextMenuEditInsertBreak
-        '
-        Me.contextMenuEditInsertBreak.Name = "contextMenuEditInsertBreak"
         '
         'separator10
         '
@@ -1575,29 +1375,9 @@ Partial Public NotInheritable Class OutputFrm
         '
         Me.contextMenuEditFind.Name = "contextMenuEditFind"
         '
-        'contextMenuEditReplace
-        '
-        Me.contextMenuEditReplace.Name = "contextMenuEditReplace"
-        '
         'separatorMenuItem12
         '
         Me.separatorMenuItem12.Name = "separatorMenuItem12"
-        '
-        'contextMenuTreeViewExpandHeadings
-        '
-        Me.contextMenuTreeViewExpandHeadings.Name = "contextMenuTreeViewExpandHeadings"
-        '
-        'contextMenuTreeViewCollapseHeadings
-        '
-        Me.contextMenuTreeViewCollapseHeadings.Name = "contextMenuTreeViewCollapseHeadings"
-        '
-        'menuFilePageSetup
-        '
-        Me.menuFilePageSetup.Name = "menuFilePageSetup"
-        '
-        'menuFileCreatePageBreaks
-        '
-        Me.menuFileCreatePageBreaks.Name = "menuFileCreatePageBreaks"
         '
         'Menu_Tools
         '
@@ -1846,37 +1626,12 @@ Partial Public NotInheritable Class OutputFrm
         '
         'Menu_File
         '
-        Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.menuFileOutputToGallery, Me.menuFileAutoAddToGallery, Me.menuFileClear, Me.menuFileCloseWindow, Me.menuFileNewWindow, Me.menuFilePageSetup, Me.menuFileCreatePageBreaks, Me.Menu_File_Save, Me.Menu_File_SaveAs, Me.Menu_File_Export, Me.Menu_File_OutputOptions, Me.Menu_File_PrintPreview, Me.Menu_File_Print, Me.Menu_File_OpenInNewWindow, Me.Menu_File_Exit, Me.Menu_File_Recent, Me.Menu_File_Open, Me.Menu_File_OutputToGallery, Me.Menu_File_AutoAddToGallery, Me.Menu_File_Clear, Me.Menu_File_CloseWindow, Me.Menu_File_NewWindow, Me.Menu_File_PageSetup, Me.Menu_File_CreatePageBreaks, Me.menuFileOpenInNewWindow, Me.menuFileExit, Me.Menu_Files_MoveTo})
+        Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CloseMenuItem, Me.Menu_File_Open_SavedSessions, Me.OutputMenuItem, Me.Separator04, Me.OpenRecentItem, Me.FavoritesItem, Me.Menu_File_SaveAs_ExistingSession, Me.CurrentsItem, Me.SaveItem, Me.PrintItem, Me.ExportItem, Me.MenuItem17, Me.MenuItem18, Me.MenuItem04, Me.MenuItem05, Me.MenuItemEight, Me.MenuItem01, Me.MenuItem02, Me.MenuItem03, Me.Menu_File_Exit, Me.menuFileExit, Me.Menu_Files_MoveTo})
         Me.Menu_File.Name = "Menu_File"
-        '
-        'Menu_File_Save
-        '
-        Me.Menu_File_Save.Name = "Menu_File_Save"
-        '
-        'Menu_File_SaveAs
-        '
-        Me.Menu_File_SaveAs.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_SaveAs_ExistingSession})
-        Me.Menu_File_SaveAs.Name = "Menu_File_SaveAs"
-        '
-        'Menu_File_Export
-        '
-        Me.Menu_File_Export.Name = "Menu_File_Export"
         '
         'menuItem6
         '
         Me.menuItem6.Name = "menuItem6"
-        '
-        'Menu_File_OutputOptions
-        '
-        Me.Menu_File_OutputOptions.Name = "Menu_File_OutputOptions"
-        '
-        'Menu_File_PrintPreview
-        '
-        Me.Menu_File_PrintPreview.Name = "Menu_File_PrintPreview"
-        '
-        'Menu_File_Print
-        '
-        Me.Menu_File_Print.Name = "Menu_File_Print"
         '
         'menuItem10
         '
@@ -1884,82 +1639,29 @@ Partial Public NotInheritable Class OutputFrm
         '
         'Menu_Edit
         '
-        Me.Menu_Edit.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.menuEditFont, Me.menuEditShowBigPic, Me.Menu_Edit_Undo, Me.Menu_Edit_Redo, Me.Menu_Edit_Cut, Me.Menu_Edit_Copy, Me.Menu_Edit_Paste, Me.Menu_Edit_Delete, Me.Menu_Edit_SelectAll, Me.Menu_Edit_Find, Me.Menu_Edit_Replace, Me.Menu_Edit_InsertBreak, Me.Menu_Edit_Font, Me.Menu_Edit_ShowBigPic})
+        Me.Menu_Edit.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ZoomInItem, Me.ZoomOutItem, Me.FitWidthItem, Me.FitPageItem, Me.ActualSizeItem, Me.Menu_Edit_Paste_PasteSpecial, Me.HelpItem, Me.AboutItem, Me.ExitItem, Me.UndoItem, Me.PrintPreviewMenuItem, Me.menuEditFont, Me.Menu_Edit_Font, Me.Separator07, Me.MenuItem06})
         Me.Menu_Edit.Name = "Menu_Edit"
-        '
-        'Menu_Edit_Undo
-        '
-        Me.Menu_Edit_Undo.Name = "Menu_Edit_Undo"
-        '
-        'Menu_Edit_Redo
-        '
-        Me.Menu_Edit_Redo.Name = "Menu_Edit_Redo"
         '
         'menuItem4
         '
         Me.menuItem4.Name = "menuItem4"
         '
-        'Menu_Edit_Cut
-        '
-        Me.Menu_Edit_Cut.Name = "Menu_Edit_Cut"
-        '
-        'Menu_Edit_Copy
-        '
-        Me.Menu_Edit_Copy.Name = "Menu_Edit_Copy"
-        '
-        'Menu_Edit_Paste
-        '
-        Me.Menu_Edit_Paste.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Edit_Paste_PasteSpecial})
-        Me.Menu_Edit_Paste.Name = "Menu_Edit_Paste"
-        '
         'menuItem9
         '
         Me.menuItem9.Name = "menuItem9"
-        '
-        'Menu_Edit_Delete
-        '
-        Me.Menu_Edit_Delete.Name = "Menu_Edit_Delete"
-        '
-        'Menu_Edit_SelectAll
-        '
-        Me.Menu_Edit_SelectAll.Name = "Menu_Edit_SelectAll"
         '
         'menuItem13
         '
         Me.menuItem13.Name = "menuItem13"
         '
-        'Menu_Edit_Find
-        '
-        Me.Menu_Edit_Find.Name = "Menu_Edit_Find"
-        '
-        'Menu_Edit_Replace
-        '
-        Me.Menu_Edit_Replace.Name = "Menu_Edit_Replace"
-        '
         'Menu_View
         '
-        Me.Menu_View.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.menuViewFitToWidth, Me.menuViewFitToWidthHeight, Me.menuViewExpandTreeview, Me.menuViewCollapseTreeview, Me.Menu_View_Normal, Me.Menu_View_PageLayout, Me.Menu_View_StatusBar, Me.Menu_View_HorizontalRuler, Me.Menu_View_Zoom, Me.Menu_View_Zoom_25, Me.Menu_View_Zoom_50, Me.Menu_View_Zoom_75, Me.Menu_View_Zoom_100, Me.Menu_View_Zoom_125, Me.Menu_View_Zoom_150, Me.Menu_View_Zoom_200, Me.Menu_View_PrevPage, Me.Menu_View_NextPage, Me.Menu_View_NavPane, Me.Menu_View_ToolBar, Me.Menu_View_Maintain, Me.Menu_View_FittoWidth, Me.Menu_View_FittoWidthHeight, Me.Menu_View_ExpandTreeview, Me.Menu_View_CollapseTreeview, Me.menuViewZoom25, Me.menuViewZoom50, Me.menuViewZoom75, Me.menuViewZoom100, Me.menuViewZoom125, Me.menuViewZoom150, Me.menuViewZoom200})
+        Me.Menu_View.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CopyItem, Me.PasteItem, Me.SelectAllItem, Me.FindItem, Me.UndoMenuItem, Me.ExportMenuItem, Me.SeparatorSix, Me.MenuItemSix2, Me.MenuItemSeven, Me.Menu_View_Zoom, Me.PrintAllMenuItem, Me.SettingsMenuItem, Me.MenuItemTwo2, Me.SixthSeparator, Me.SaveMenuItem, Me.PrintMenuItem})
         Me.Menu_View.Name = "Menu_View"
-        '
-        'Menu_View_Normal
-        '
-        Me.Menu_View_Normal.Name = "Menu_View_Normal"
-        '
-        'Menu_View_PageLayout
-        '
-        Me.Menu_View_PageLayout.Name = "Menu_View_PageLayout"
         '
         'menuItem8
         '
         Me.menuItem8.Name = "menuItem8"
-        '
-        'Menu_View_StatusBar
-        '
-        Me.Menu_View_StatusBar.Name = "Menu_View_StatusBar"
-        '
-        'Menu_View_HorizontalRuler
-        '
-        Me.Menu_View_HorizontalRuler.Name = "Menu_View_HorizontalRuler"
         '
         'menuItem19
         '
@@ -1968,6 +1670,7 @@ Partial Public NotInheritable Class OutputFrm
         'Menu_View_Zoom
         '
         Me.Menu_View_Zoom.Name = "Menu_View_Zoom"
+        Me.Menu_View_Zoom.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_View_Zoom_25, Me.Menu_View_Zoom_50, Me.Menu_View_Zoom_75, Me.Menu_View_Zoom_100, Me.Menu_View_Zoom_125, Me.Menu_View_Zoom_150, Me.Menu_View_Zoom_200})
         '
         'Menu_View_Zoom_25
         '
@@ -1997,10 +1700,6 @@ Partial Public NotInheritable Class OutputFrm
         '
         Me.Menu_View_Zoom_200.Name = "Menu_View_Zoom_200"
         '
-        'Menu_File_OpenInNewWindow
-        '
-        Me.Menu_File_OpenInNewWindow.Name = "Menu_File_OpenInNewWindow"
-        '
         'toolStripMenuItem1
         '
         Me.toolStripMenuItem1.Name = "toolStripMenuItem1"
@@ -2011,7 +1710,7 @@ Partial Public NotInheritable Class OutputFrm
         '
         'ContextMenu_Edit
         '
-        Me.ContextMenu_Edit.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.contextMenuEditShowBigPic, Me.contextMenuEditUndo, Me.contextMenuEditRedo, Me.contextMenuEditFont, Me.contextMenuEditDelete, Me.contextMenuEditSelectAll, Me.contextMenuEditInsertBreak, Me.contextMenuEditFind, Me.contextMenuEditReplace, Me.ContextMenu_Edit_Cut, Me.ContextMenu_Edit_Copy, Me.ContextMenu_Edit_Paste, Me.ContextMenu_Edit_ShowBigPic, Me.ContextMenu_Edit_Undo, Me.ContextMenu_Edit_Redo, Me.ContextMenu_Edit_Font, Me.ContextMenu_Edit_Delete, Me.ContextMenu_Edit_SelectAll, Me.ContextMenu_Edit_InsertBreak, Me.ContextMenu_Edit_Find, Me.ContextMenu_Edit_Replace, Me.contextMenuEditCut, Me.contextMenuEditCopy, Me.contextMenuEditPaste})
+        Me.ContextMenu_Edit.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.contextMenuEditDelete, Me.contextMenuEditFind, Me.ContextMenu_Edit_Delete, Me.ContextMenu_Edit_Find})
         Me.ContextMenu_Edit.Name = "ContextMenu_Edit"
         '
         'ContextMenu_Edit_Cut
@@ -2025,10 +1724,6 @@ Partial Public NotInheritable Class OutputFrm
         'ContextMenu_Edit_Paste
         '
         Me.ContextMenu_Edit_Paste.Name = "ContextMenu_Edit_Paste"
-        '
-        'Menu_File_Recent
-        '
-        Me.Menu_File_Recent.Name = "Menu_File_Recent"
         '
         'ToolBarPanel
         '
@@ -2134,50 +1829,13 @@ Partial Public NotInheritable Class OutputFrm
         '
         Me.PageLabel.Name = "PageLabel"
         '
-        'Menu_View_PrevPage
-        '
-        Me.Menu_View_PrevPage.Name = "Menu_View_PrevPage"
-        '
-        'Menu_View_NextPage
-        '
-        Me.Menu_View_NextPage.Name = "Menu_View_NextPage"
-        '
         'ToolStripSeparator5
         '
         Me.ToolStripSeparator5.Name = "ToolStripSeparator5"
         '
-        'Menu_View_NavPane
-        '
-        Me.Menu_View_NavPane.Name = "Menu_View_NavPane"
-        '
-        'Menu_Edit_InsertBreak
-        '
-        Me.Menu_Edit_InsertBreak.Name = "Menu_Edit_InsertBreak"
-        '
         'FillWindowBothButton
         '
         Me.FillWindowBothButton.Name = "FillWindowBothButton"
-        '
-        'ContextMenu_TreeView
-        '
-        Me.ContextMenu_TreeView.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.contextMenuTreeViewExpandHeadings, Me.contextMenuTreeViewCollapseHeadings, Me.ContextMenu_TreeView_GotoLocation, Me.ContextMenu_TreeView_CopySection, Me.ContextMenu_TreeView_DeleteSection, Me.ContextMenu_TreeView_CutSection, Me.ContextMenu_TreeView_ExpandHeadings, Me.ContextMenu_TreeView_CollapseHeadings})
-        Me.ContextMenu_TreeView.Name = "ContextMenu_TreeView"
-        '
-        'ContextMenu_TreeView_GotoLocation
-        '
-        Me.ContextMenu_TreeView_GotoLocation.Name = "ContextMenu_TreeView_GotoLocation"
-        '
-        'ContextMenu_TreeView_CopySection
-        '
-        Me.ContextMenu_TreeView_CopySection.Name = "ContextMenu_TreeView_CopySection"
-        '
-        'ContextMenu_TreeView_DeleteSection
-        '
-        Me.ContextMenu_TreeView_DeleteSection.Name = "ContextMenu_TreeView_DeleteSection"
-        '
-        'ContextMenu_TreeView_CutSection
-        '
-        Me.ContextMenu_TreeView_CutSection.Name = "ContextMenu_TreeView_CutSection"
         '
         'SendtoCollectionButton
         '
@@ -2187,18 +1845,9 @@ Partial Public NotInheritable Class OutputFrm
         '
         Me.AutoAddChkBox.Name = "AutoAddChkBox"
         '
-        'Menu_File_Open
-        '
-        Me.Menu_File_Open.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_Open_SavedSessions})
-        Me.Menu_File_Open.Name = "Menu_File_Open"
-        '
         'OutputWindowButton
         '
         Me.OutputWindowButton.Name = "OutputWindowButton"
-        '
-        'Menu_View_ToolBar
-        '
-        Me.Menu_View_ToolBar.Name = "Menu_View_ToolBar"
         '
         'Panel12
         '
@@ -2264,25 +1913,9 @@ Partial Public NotInheritable Class OutputFrm
         '
         Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
         '
-        'Menu_View_Maintain
-        '
-        Me.Menu_View_Maintain.Name = "Menu_View_Maintain"
-        '
-        'Menu_View_FittoWidth
-        '
-        Me.Menu_View_FittoWidth.Name = "Menu_View_FittoWidth"
-        '
-        'Menu_View_FittoWidthHeight
-        '
-        Me.Menu_View_FittoWidthHeight.Name = "Menu_View_FittoWidthHeight"
-        '
         'Panel10
         '
         Me.Panel10.Name = "Panel10"
-        '
-        'ContextMenu_Edit_ShowBigPic
-        '
-        Me.ContextMenu_Edit_ShowBigPic.Name = "ContextMenu_Edit_ShowBigPic"
         '
         'ProgressPanel
         '
@@ -2365,22 +1998,6 @@ Partial Public NotInheritable Class OutputFrm
         '
         Me.ToolStripMenuItem6.Name = "ToolStripMenuItem6"
         '
-        'Menu_View_ExpandTreeview
-        '
-        Me.Menu_View_ExpandTreeview.Name = "Menu_View_ExpandTreeview"
-        '
-        'Menu_View_CollapseTreeview
-        '
-        Me.Menu_View_CollapseTreeview.Name = "Menu_View_CollapseTreeview"
-        '
-        'Menu_File_OutputToGallery
-        '
-        Me.Menu_File_OutputToGallery.Name = "Menu_File_OutputToGallery"
-        '
-        'Menu_File_AutoAddToGallery
-        '
-        Me.Menu_File_AutoAddToGallery.Name = "Menu_File_AutoAddToGallery"
-        '
         'ToolStripMenuItem7
         '
         Me.ToolStripMenuItem7.Name = "ToolStripMenuItem7"
@@ -2393,17 +2010,9 @@ Partial Public NotInheritable Class OutputFrm
         '
         Me.OutputCollectionButton.Name = "OutputCollectionButton"
         '
-        'Menu_File_Clear
-        '
-        Me.Menu_File_Clear.Name = "Menu_File_Clear"
-        '
         'ToolStripMenuItem9
         '
         Me.ToolStripMenuItem9.Name = "ToolStripMenuItem9"
-        '
-        'Menu_File_CloseWindow
-        '
-        Me.Menu_File_CloseWindow.Name = "Menu_File_CloseWindow"
         '
         'Menu_Edit_Font
         '
@@ -2412,10 +2021,6 @@ Partial Public NotInheritable Class OutputFrm
         'ToolStripMenuItem10
         '
         Me.ToolStripMenuItem10.Name = "ToolStripMenuItem10"
-        '
-        'Menu_File_NewWindow
-        '
-        Me.Menu_File_NewWindow.Name = "Menu_File_NewWindow"
         '
         'ToolStripSeparator4
         '
@@ -2437,18 +2042,6 @@ Partial Public NotInheritable Class OutputFrm
         '
         Me.ToolStripMenuItem11.Name = "ToolStripMenuItem11"
         '
-        'Menu_Edit_ShowBigPic
-        '
-        Me.Menu_Edit_ShowBigPic.Name = "Menu_Edit_ShowBigPic"
-        '
-        'ContextMenu_Edit_Undo
-        '
-        Me.ContextMenu_Edit_Undo.Name = "ContextMenu_Edit_Undo"
-        '
-        'ContextMenu_Edit_Redo
-        '
-        Me.ContextMenu_Edit_Redo.Name = "ContextMenu_Edit_Redo"
-        '
         'ToolStripSeparator3
         '
         Me.ToolStripSeparator3.Name = "ToolStripSeparator3"
@@ -2461,10 +2054,6 @@ Partial Public NotInheritable Class OutputFrm
         '
         Me.ToolStripSeparator8.Name = "ToolStripSeparator8"
         '
-        'ContextMenu_Edit_Font
-        '
-        Me.ContextMenu_Edit_Font.Name = "ContextMenu_Edit_Font"
-        '
         'ToolStripSeparator9
         '
         Me.ToolStripSeparator9.Name = "ToolStripSeparator9"
@@ -2472,14 +2061,6 @@ Partial Public NotInheritable Class OutputFrm
         'ContextMenu_Edit_Delete
         '
         Me.ContextMenu_Edit_Delete.Name = "ContextMenu_Edit_Delete"
-        '
-        'ContextMenu_Edit_SelectAll
-        '
-        Me.ContextMenu_Edit_SelectAll.Name = "ContextMenu_Edit_SelectAll"
-        '
-        'ContextMenu_Edit_InsertBreak
-        '
-        Me.ContextMenu_Edit_InsertBreak.Name = "ContextMenu_Edit_InsertBreak"
         '
         'ToolStripSeparator10
         '
@@ -2489,29 +2070,9 @@ Partial Public NotInheritable Class OutputFrm
         '
         Me.ContextMenu_Edit_Find.Name = "ContextMenu_Edit_Find"
         '
-        'ContextMenu_Edit_Replace
-        '
-        Me.ContextMenu_Edit_Replace.Name = "ContextMenu_Edit_Replace"
-        '
         'ToolStripMenuItem12
         '
         Me.ToolStripMenuItem12.Name = "ToolStripMenuItem12"
-        '
-        'ContextMenu_TreeView_ExpandHeadings
-        '
-        Me.ContextMenu_TreeView_ExpandHeadings.Name = "ContextMenu_TreeView_ExpandHeadings"
-        '
-        'ContextMenu_TreeView_CollapseHeadings
-        '
-        Me.ContextMenu_TreeView_CollapseHeadings.Name = "ContextMenu_TreeView_CollapseHeadings"
-        '
-        'Menu_File_PageSetup
-        '
-        Me.Menu_File_PageSetup.Name = "Menu_File_PageSetup"
-        '
-        'Menu_File_CreatePageBreaks
-        '
-        Me.Menu_File_CreatePageBreaks.Name = "Menu_File_CreatePageBreaks"
         '
         'PanelNC2
         '
@@ -2753,38 +2314,6 @@ Partial Public NotInheritable Class OutputFrm
         '
         Me.DataEntrySeparator.Name = "DataEntrySeparator"
         '
-        'menuViewZoom25
-        '
-        Me.menuViewZoom25.Name = "menuViewZoom25"
-        '
-        'menuViewZoom50
-        '
-        Me.menuViewZoom50.Name = "menuViewZoom50"
-        '
-        'menuViewZoom75
-        '
-        Me.menuViewZoom75.Name = "menuViewZoom75"
-        '
-        'menuViewZoom100
-        '
-        Me.menuViewZoom100.Name = "menuViewZoom100"
-        '
-        'menuViewZoom125
-        '
-        Me.menuViewZoom125.Name = "menuViewZoom125"
-        '
-        'menuViewZoom150
-        '
-        Me.menuViewZoom150.Name = "menuViewZoom150"
-        '
-        'menuViewZoom200
-        '
-        Me.menuViewZoom200.Name = "menuViewZoom200"
-        '
-        'menuFileOpenInNewWindow
-        '
-        Me.menuFileOpenInNewWindow.Name = "menuFileOpenInNewWindow"
-        '
         'separatorMenuFileOpenInNewWindow
         '
         Me.separatorMenuFileOpenInNewWindow.Name = "separatorMenuFileOpenInNewWindow"
@@ -2796,18 +2325,6 @@ Partial Public NotInheritable Class OutputFrm
         'contextMenuEdit
         '
         Me.contextMenuEdit.Name = "contextMenuEdit"
-        '
-        'contextMenuEditCut
-        '
-        Me.contextMenuEditCut.Name = "contextMenuEditCut"
-        '
-        'contextMenuEditCopy
-        '
-        Me.contextMenuEditCopy.Name = "contextMenuEditCopy"
-        '
-        'contextMenuEditPaste
-        '
-        Me.contextMenuEditPaste.Name = "contextMenuEditPaste"
         '
         'PanelTwo
         '
@@ -2968,6 +2485,7 @@ Partial Public NotInheritable Class OutputFrm
         'ContextMenuStrip1
         '
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuItem07, Me.MenuItem08, Me.ContextMenu_Edit_Cut, Me.ContextMenu_Edit_Copy, Me.ContextMenu_Edit_Paste, Me.MenuItem11, Me.MenuItem12, Me.MenuItem14, Me.MenuItem09, Me.Separator08, Me.MenuItemThree})
         '
         'OutputFrm
         '

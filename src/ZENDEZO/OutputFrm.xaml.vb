@@ -100,7 +100,7 @@ Partial Public NotInheritable Class OutputFrm
 
 #Region " --------------------- SplitContainer Events -------------------------- "
 
-    Private Sub OnSplitterMoved(ByVal sender As System.Object, ByVal e As System.Windows.Forms.SplitterEventArgs)
+    Private Sub OnSplitterMoved(ByVal sender As System.Object, ByVal e As System.Windows.Forms.SplitterEventArgs) Handles MainSplitter.SplitterMoved
         ' Each button is hidden once its left edge comes within 5 pixels of the status label's
         ' right edge.
         If _hasPendingChange Then
@@ -315,18 +315,18 @@ MM2:
         RefreshTimer2.Interval = 100
     End Sub
 
-    Private Sub OnRebuildTimerTick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnRebuildTimerTick(ByVal sender As Object, ByVal e As System.EventArgs) Handles RefreshTimer.Tick
         TreeView_Init()
         ' Turned off after one rebuild, so one deferred request gives one rebuild.
         RefreshTimer.Enabled = False
     End Sub
 
-    Private Sub OnScrollTimerTick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnScrollTimerTick(ByVal sender As Object, ByVal e As System.EventArgs) Handles RefreshTimer2.Tick
         VerticalScrollEvents()
         RefreshTimer2.Enabled = False
     End Sub
 
-    Private Sub OnPositionTimerTick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnPositionTimerTick(ByVal sender As Object, ByVal e As System.EventArgs) Handles AutoSaveTimer.Tick
         InputPositionEvents()
         AutoSaveTimer.Enabled = False
     End Sub

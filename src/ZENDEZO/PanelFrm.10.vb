@@ -35,14 +35,14 @@ Partial Public NotInheritable Class PanelFrm
 
     End Sub
 
-    Private Sub OnViewMenuOpening(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnViewMenuOpening(ByVal sender As Object, ByVal e As EventArgs) Handles Menu_Run.DropDownOpening
         ' The check marks reflect the stored values at the moment the menu opens; any nonzero
         ' value counts as checked.
         MenuItem20.Checked = GlobalSettings.SampleSizeCombined <> 0
         MenuItem21.Checked = GlobalSettings.LegendFontSize <> 0
     End Sub
 
-    Private Sub UpdateFilterMenuState(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub UpdateFilterMenuState(ByVal sender As Object, ByVal e As EventArgs) Handles Menu_Data.DropDownOpening
         MenuItem60.Checked = GrdFrm._groupByDefinition.FilterON
         GetMenuItem62().Checked = GrdFrm._groupByDefinition.FreezeSubsetON
         ' The freeze-subset item can only be used while the filter is on.
@@ -74,15 +74,15 @@ Partial Public NotInheritable Class PanelFrm
 
     End Sub
 
-    Private Sub OnNotesMenuClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnNotesMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItemFourth.Click
         ToggleLowerPanel()
     End Sub
 
-    Private Sub OnToggleDisplayClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnToggleDisplayClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItemFifth.Click
         ToggleDisplayMode()
     End Sub
 
-    Private Sub OnRunActionClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnRunActionClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem04.Click
         ToggleSplitPanel()
     End Sub
 

@@ -146,21 +146,21 @@ Partial Public NotInheritable Class PanelFrm
     End Sub
 
     Private Sub HighlightHeaderOnEnter(ByVal sender As System.Object,
-     ByVal e As System.EventArgs)
+     ByVal e As System.EventArgs) Handles Btn_HelpCenterShow.MouseEnter
 
         SetHeaderHighlight(True)
 
     End Sub
 
     Private Sub UnhighlightHeaderOnLeave(ByVal sender As System.Object,
-     ByVal e As System.EventArgs)
+     ByVal e As System.EventArgs) Handles Btn_HelpCenterShow.MouseLeave
 
         SetHeaderHighlight(False)
 
     End Sub
 
     Private Sub OnToggleMouseClick(ByVal sender As System.Object,
-     ByVal e As MouseEventArgs)
+     ByVal e As MouseEventArgs) Handles Btn_HelpCenterShow.MouseClick
 
         If e.Button = System.Windows.Forms.MouseButtons.Left Then
             ToggleSplitPanel()
@@ -169,7 +169,7 @@ Partial Public NotInheritable Class PanelFrm
     End Sub
 
     Private Sub OnToggleKeyDown(ByVal sender As System.Object,
-     ByVal e As KeyEventArgs)
+     ByVal e As KeyEventArgs) Handles Btn_HelpCenterShow.KeyDown
 
         ' KeyData includes modifiers, so only a bare Space or Return toggles. The key is routed
         ' through the mouse handler so keyboard and mouse share one path.
@@ -180,7 +180,7 @@ Partial Public NotInheritable Class PanelFrm
     End Sub
 
     Private Sub ShowFirstPopup(ByVal sender As System.Object,
-     ByVal e As System.EventArgs)
+     ByVal e As System.EventArgs) Handles CustomPopup36.GetWindowReady
 
         ' One _isDirty flag gates all three popups. Showing any of them clears it, and no popup
         ' opens again until one of the reset handlers sets it.
@@ -194,14 +194,14 @@ Partial Public NotInheritable Class PanelFrm
     End Sub
 
     Private Sub ResetFirstPopupGate(ByVal sender As System.Object,
-     ByVal e As System.EventArgs)
+     ByVal e As System.EventArgs) Handles CustomPopup36.MouseEnter
 
         _isDirty = True
 
     End Sub
 
     Private Sub ShowSecondPopup(ByVal sender As System.Object,
-     ByVal e As System.EventArgs)
+     ByVal e As System.EventArgs) Handles CustomPopup38.GetWindowReady
 
         If _isDirty Then
             _isDirty = False
@@ -213,14 +213,14 @@ Partial Public NotInheritable Class PanelFrm
     End Sub
 
     Private Sub ResetSecondPopupGate(ByVal sender As System.Object,
-     ByVal e As System.EventArgs)
+     ByVal e As System.EventArgs) Handles CustomPopup38.MouseEnter
 
         _isDirty = True
 
     End Sub
 
     Private Sub ShowThirdPopup(ByVal sender As System.Object,
-     ByVal e As System.EventArgs)
+     ByVal e As System.EventArgs) Handles CustomPopup40.GetWindowReady
 
         If _isDirty Then
             _isDirty = False
@@ -232,14 +232,14 @@ Partial Public NotInheritable Class PanelFrm
     End Sub
 
     Private Sub ResetThirdPopupGate(ByVal sender As System.Object,
-     ByVal e As System.EventArgs)
+     ByVal e As System.EventArgs) Handles CustomPopup40.MouseEnter
 
         _isDirty = True
 
     End Sub
 
     Private Sub OnLicenseOptionChanged(ByVal sender As System.Object,
-     ByVal e As System.EventArgs)
+     ByVal e As System.EventArgs) Handles CheckBox_Documentation.CheckedChanged
 
         If UseDpiScaling Then
             ' The option is applied only when UseDpiScaling is set and the license is Test. The

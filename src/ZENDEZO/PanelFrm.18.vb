@@ -244,7 +244,8 @@ Partial Public NotInheritable Class PanelFrm
     End Sub
 
 
-    Private Sub OnEditMenuClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnEditMenuClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Spreadsheet_Menu_Undo.Click, Spreadsheet_Menu_Redo.Click, MenuItem13.Click, MenuItem142.Click,
+            MenuItem15.Click, MenuItem16.Click, MenuItem17.Click
 
         If Spreadsheet(_panelOffsetX).EditMode Then
 
@@ -294,7 +295,7 @@ Partial Public NotInheritable Class PanelFrm
 
     End Sub
 
-    Private Sub OnEditMenuOpening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub OnEditMenuOpening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Context_Edit_Spreadsheet.Opening
 
         ' The editor has no redo or clear, so those items are hidden while editing. There the Undo
         ' state comes from OnEditorNotify and OnEditingStarted.

@@ -16,7 +16,7 @@ Partial Public NotInheritable Class PanelFrm
 #End Region
 
 #Region "Window Open Section"
-	Private Sub OnFormLoad(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnFormLoad(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 		SuspendLayout()
 
 		' Kept False during load so OnFormResize and OnSplitterMoved skip their layout work while
@@ -74,7 +74,7 @@ Partial Public NotInheritable Class PanelFrm
 
 
 	End Sub
-	Private Sub OnPanelActivated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnPanelActivated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Activated
 		PanelLoader.PopulatePanel(PanelObjects, NumFields, Me)
 
 		ArrangeControls()
@@ -97,7 +97,7 @@ Partial Public NotInheritable Class PanelFrm
 			PanelLoader.ApplyPanelRules(PanelLoader.PanelKind.Standard, ProcIdNum)
 		End If
 	End Sub
-	Private Sub OnFormResize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnFormResize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Resize
 		If Me.WindowState <> FormWindowState.Minimized Then
 			If UseDpiScaling Then
 				Dim container As SplitContainer = GetMainSplitContainer()
@@ -110,7 +110,7 @@ Partial Public NotInheritable Class PanelFrm
 		End If
 	End Sub
 
-	Private Sub OnFormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs)
+	Private Sub OnFormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 		'------------------------------------------
 		'SAVING THE FORM SIZE AND STATE
 		'------------------------------------------
@@ -120,7 +120,7 @@ Partial Public NotInheritable Class PanelFrm
 		ImageFactory.SaveWindowSetting(ImageFactory.GridArea.FormSettings, Me.Name, "Panel2Collapsed", _isHelpVisible.ToString(), True)
 		ImageFactory.SaveWindowSetting(ImageFactory.GridArea.FormSettings, Me.Name, "SplitContainer1.SplitterDistance", GetSplitContainer1().SplitterDistance.ToString(), True)
 	End Sub
-	Private Sub OnFormClosed(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs)
+	Private Sub OnFormClosed(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 		' Default settings are written only when UpdateVersionMajor is 0, the same condition
 		' LoadDefaultProcSettings checks.
 		If GlobalSettings.UpdateVersionMajor = 0 Then
@@ -138,7 +138,7 @@ Partial Public NotInheritable Class PanelFrm
 	End Sub
 
 	'------------------------SplitContainer1.Panel1 - maximize the width so it looks better
-	Private Sub OnSplitterMoved(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.SplitterEventArgs)
+	Private Sub OnSplitterMoved(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.SplitterEventArgs) Handles splitContainerNc1.SplitterMoved
 		If (UseDpiScaling) Then
 			' Keeps the splitter from moving past the width fixed at load.
 			If GetMainSplitContainer().SplitterDistance > _tabHeight Then

@@ -220,7 +220,7 @@ Partial Public NotInheritable Class PanelFrm
 
     End Sub
 
-    Private Sub UpdateToggleChecked(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub UpdateToggleChecked(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_File.DropDownOpening
 
         MenuItem182.Checked = (GlobalSettings.ConfidenceLevelIndex <> 0)
 

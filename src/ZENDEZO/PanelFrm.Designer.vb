@@ -70,7 +70,6 @@ Partial Public NotInheritable Class PanelFrm
     Friend WithEvents menuHelpVideosProcWindow As System.Windows.Forms.ToolStripMenuItem
 
     Friend WithEvents LabelSecondary As RenlevoControls.LabelNC
-    Friend WithEvents MenuItem19 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents CustomPopup36 As RenlevoControls.DropDownButtonOrangeCustomPopup
     Friend WithEvents CustomPopup38 As RenlevoControls.DropDownButtonOrangeCustomPopup
     Friend WithEvents Panel44 As RenlevoControls.PanelNC
@@ -78,7 +77,6 @@ Partial Public NotInheritable Class PanelFrm
     Friend WithEvents Button50 As RenlevoControls.ButtonNC
     Friend WithEvents MenuItem56 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuItem60 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem62 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuItem66 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuItem70 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuItem20 As System.Windows.Forms.ToolStripMenuItem
@@ -93,8 +91,6 @@ Partial Public NotInheritable Class PanelFrm
     Friend WithEvents CustomPopup40 As RenlevoControls.DropDownButtonOrangeCustomPopup
     Friend WithEvents OrangeButton12 As RenlevoControls.ButtonOrange
     Friend WithEvents ButtonOrange01 As RenlevoControls.ButtonOrange
-    Friend WithEvents HelpMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItemPrimary As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PrintButton As RenlevoControls.ButtonOrange
     Friend WithEvents HomeMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SaveButton As RenlevoControls.ButtonOrange
@@ -124,23 +120,19 @@ Partial Public NotInheritable Class PanelFrm
     Friend WithEvents OrangeButton6 As RenlevoControls.ButtonOrange
     Friend WithEvents MenuItem02 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents OrangeButton5 As RenlevoControls.ButtonOrange
-    Friend WithEvents DocumentationCheckBox As RenlevoControls.CheckBoxNC
     Friend WithEvents MenuItem04 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents CurvedPanel4 As RenlevoControls.PanelCurvedNC
     Friend WithEvents Panel9 As RenlevoControls.PanelNC
     Friend WithEvents RightCurvedPanel As RenlevoControls.PanelCurvedNC
     Friend WithEvents BottomCurvedPanel As RenlevoControls.PanelCurvedNC
     Friend WithEvents TitleLabel As RenlevoControls.LabelNC
-    Friend WithEvents MenuItem11 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuItem13 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuItem142 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuItem15 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuItem16 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem12 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuItem17 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Separator05 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents Panel4 As RenlevoControls.PanelNC
-    Friend WithEvents ToolsMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents LabelTertiary As RenlevoControls.LabelNC
     Friend WithEvents LabelStatus As RenlevoControls.LabelNC
     Friend WithEvents PanelMain As RenlevoControls.PanelNC
@@ -168,7 +160,7 @@ Partial Public NotInheritable Class PanelFrm
         Return LabelSecondary
     End Function
     Friend Function GetMenuItem19() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItem19
+        Return Menu_File_Recent
     End Function
     Friend Function GetCustomPopup36() As RenlevoControls.DropDownButtonOrangeCustomPopup
         Return CustomPopup36
@@ -186,7 +178,7 @@ Partial Public NotInheritable Class PanelFrm
         Return Button50
     End Function
     Friend Function GetMenuItem62() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItem62
+        Return Menu_Data_Filter_HideRows
     End Function
     Friend Function GetContentPanel() As RenlevoControls.PanelNC
         Return ContentPanel
@@ -219,10 +211,10 @@ Partial Public NotInheritable Class PanelFrm
         Return ButtonOrange01
     End Function
     Friend Function GetHelpMenuItem() As System.Windows.Forms.ToolStripMenuItem
-        Return HelpMenuItem
+        Return Menu_Run_RunProc
     End Function
     Friend Function GetMenuItemPrimary() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItemPrimary
+        Return Menu_Run_Abort
     End Function
     Friend Function GetOrangeButton1() As RenlevoControls.ButtonOrange
         Return OrangeButton1
@@ -251,14 +243,20 @@ Partial Public NotInheritable Class PanelFrm
     Friend Function GetBottomCurvedPanel() As RenlevoControls.PanelCurvedNC
         Return BottomCurvedPanel
     End Function
+    ''' <summary>The Test licence's option box, under the name its CheckedChanged handler reads.</summary>
+    Friend ReadOnly Property DocumentationCheckBox As RenlevoControls.CheckBoxNC
+        Get
+            Return CheckBox_Documentation
+        End Get
+    End Property
     Friend Function GetMenuItem11() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItem11
+        Return Spreadsheet_Menu_Undo
     End Function
     Friend Function GetMenuItem12() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItem12
+        Return Spreadsheet_Menu_Redo
     End Function
     Friend Function GetToolsMenuItem() As System.Windows.Forms.ToolStripMenuItem
-        Return ToolsMenuItem
+        Return Menu_Run
     End Function
     Friend Function GetMainSplitContainer() As RenlevoControls.SplitContainerNC
         Return splitContainerNc1
@@ -553,13 +551,8 @@ Partial Public NotInheritable Class PanelFrm
         Me.menuHelpVideosProcWindow = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolbarPanel = New RenlevoControls.PanelNC()
         Me.Menu_File = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_File_New = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_File_Open = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_File_Close = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuSeparator1 = New System.Windows.Forms.ToolStripSeparator()
-        Me.Menu_File_SaveSettingsToFile = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuSeparator2 = New System.Windows.Forms.ToolStripSeparator()
-        Me.Menu_File_Exit = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Run = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Run_RunProc = New System.Windows.Forms.ToolStripMenuItem()
         Me.SpacerTop = New RenlevoControls.PanelNC()
@@ -604,7 +597,6 @@ Partial Public NotInheritable Class PanelFrm
         Me.Btn_Run = New RenlevoControls.ButtonGreen()
         Me.Btn_Abort = New RenlevoControls.ButtonRed()
         Me.Menu_Run_Abort = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_File_LoadExample = New System.Windows.Forms.ToolStripMenuItem()
         Me.LabelNC6 = New RenlevoControls.LabelNC()
         Me.Panel_ProcInfo = New RenlevoControls.PanelNC()
         Me.PanelCurved45 = New RenlevoControls.PanelCurvedNC()
@@ -613,8 +605,6 @@ Partial Public NotInheritable Class PanelFrm
         Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
         Me.Label_ProcName = New RenlevoControls.LabelNC()
         Me.ViewToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_View_ToolBar = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_View_ProcInfo = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Help_MoreHelp = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem3 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripMenuItem4 = New System.Windows.Forms.ToolStripSeparator()
@@ -623,7 +613,6 @@ Partial Public NotInheritable Class PanelFrm
         Me.ToolStripSeparator54 = New System.Windows.Forms.ToolStripSeparator()
         Me.Menu_Help_ContactUs = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripSeparator()
-        Me.Menu_File_Options = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem6 = New System.Windows.Forms.ToolStripSeparator()
         Me.Menu_UpdateNotes = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem71 = New System.Windows.Forms.ToolStripSeparator()
@@ -654,14 +643,12 @@ Partial Public NotInheritable Class PanelFrm
         Me.Btn_ShowHideToolbar = New RenlevoControls.ButtonOrange()
         Me.ToolStripSeparator16 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_Help_Videos_ProcWindow = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator17 = New System.Windows.Forms.ToolStripSeparator()
         Me.Menu_Help_Videos_GettingStarted = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator18 = New System.Windows.Forms.ToolStripSeparator()
         Me.Menu_Help_Videos_AllVideos = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Help_GettingStartedWindow = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator19 = New System.Windows.Forms.ToolStripSeparator()
-        Me.Menu_View_HelpCenter = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Help_Videos_GraphicsIntroduction = New System.Windows.Forms.ToolStripMenuItem()
         Me.Btn_HelpCenter_ProcVideo = New RenlevoControls.ButtonOrange()
         Me.Menu_Help_Videos_PlotFillsColorsGradients = New System.Windows.Forms.ToolStripMenuItem()
@@ -675,17 +662,8 @@ Partial Public NotInheritable Class PanelFrm
         Me.Spreadsheet_Menu_Undo = New System.Windows.Forms.ToolStripMenuItem()
         Me.Spreadsheet_Menu_Redo = New System.Windows.Forms.ToolStripMenuItem()
         Me.Spreadsheet_Menu_Separator1 = New System.Windows.Forms.ToolStripSeparator()
-        Me.Spreadsheet_Menu_Cut = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Spreadsheet_Menu_Copy = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Spreadsheet_Menu_Paste = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Spreadsheet_Menu_Separator2 = New System.Windows.Forms.ToolStripSeparator()
-        Me.Spreadsheet_Menu_Delete = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Spreadsheet_Menu_Reset = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_File_AutoSaveSettings = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_File_Recent = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem8 = New System.Windows.Forms.ToolStripSeparator()
-        Me.Menu_Run_OutputSettings = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_Run_CreatePageBreaks = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Tools_BoxCoxTransformation = New System.Windows.Forms.ToolStripMenuItem()
         Me.P_300_BoxCoxSingle3 = New System.Windows.Forms.ToolStripMenuItem()
         Me.P_301_BoxCoxMultiGroup3 = New System.Windows.Forms.ToolStripMenuItem()
@@ -721,14 +699,10 @@ Partial Public NotInheritable Class PanelFrm
         Me.StatusBtn_Filter = New RenlevoControls.ButtonOrange()
         Me.Menu_Data = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Data_Filter = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_Data_Filter_Edit = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem61 = New System.Windows.Forms.ToolStripSeparator()
-        Me.Menu_Data_Filter_Activate = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Data_Filter_HideRows = New System.Windows.Forms.ToolStripMenuItem()
         Me.Menu_Data_GroupBy = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Menu_Data_GroupBy_Edit = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator170 = New System.Windows.Forms.ToolStripSeparator()
-        Me.Menu_Data_GroupBy_Activate = New System.Windows.Forms.ToolStripMenuItem()
         Me.PanelNC222 = New RenlevoControls.PanelNC()
         Me.PanelNC223 = New RenlevoControls.PanelNC()
         Me.ToolStripMenuItem79 = New System.Windows.Forms.ToolStripSeparator()
@@ -738,7 +712,6 @@ Partial Public NotInheritable Class PanelFrm
         Me.CheckBox_Documentation = New RenlevoControls.CheckBoxNC()
         Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
         Me.LabelSecondary = New RenlevoControls.LabelNC()
-        Me.MenuItem19 = New System.Windows.Forms.ToolStripMenuItem()
         Me.CustomPopup36 = New RenlevoControls.DropDownButtonOrangeCustomPopup()
         Me.CustomPopup38 = New RenlevoControls.DropDownButtonOrangeCustomPopup()
         Me.Panel44 = New RenlevoControls.PanelNC()
@@ -746,7 +719,6 @@ Partial Public NotInheritable Class PanelFrm
         Me.Button50 = New RenlevoControls.ButtonNC()
         Me.MenuItem56 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem60 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem62 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem66 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem70 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem20 = New System.Windows.Forms.ToolStripMenuItem()
@@ -761,8 +733,6 @@ Partial Public NotInheritable Class PanelFrm
         Me.CustomPopup40 = New RenlevoControls.DropDownButtonOrangeCustomPopup()
         Me.OrangeButton12 = New RenlevoControls.ButtonOrange()
         Me.ButtonOrange01 = New RenlevoControls.ButtonOrange()
-        Me.HelpMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemPrimary = New System.Windows.Forms.ToolStripMenuItem()
         Me.PrintButton = New RenlevoControls.ButtonOrange()
         Me.HomeMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SaveButton = New RenlevoControls.ButtonOrange()
@@ -792,23 +762,19 @@ Partial Public NotInheritable Class PanelFrm
         Me.OrangeButton6 = New RenlevoControls.ButtonOrange()
         Me.MenuItem02 = New System.Windows.Forms.ToolStripMenuItem()
         Me.OrangeButton5 = New RenlevoControls.ButtonOrange()
-        Me.DocumentationCheckBox = New RenlevoControls.CheckBoxNC()
         Me.MenuItem04 = New System.Windows.Forms.ToolStripMenuItem()
         Me.CurvedPanel4 = New RenlevoControls.PanelCurvedNC()
         Me.Panel9 = New RenlevoControls.PanelNC()
         Me.RightCurvedPanel = New RenlevoControls.PanelCurvedNC()
         Me.BottomCurvedPanel = New RenlevoControls.PanelCurvedNC()
         Me.TitleLabel = New RenlevoControls.LabelNC()
-        Me.MenuItem11 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem13 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem142 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem15 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem16 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem12 = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuItem17 = New System.Windows.Forms.ToolStripMenuItem()
         Me.Separator05 = New System.Windows.Forms.ToolStripSeparator()
         Me.Panel4 = New RenlevoControls.PanelNC()
-        Me.ToolsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.LabelTertiary = New RenlevoControls.LabelNC()
         Me.LabelStatus = New RenlevoControls.LabelNC()
         Me.PanelMain = New RenlevoControls.PanelNC()
@@ -1367,7 +1333,7 @@ Partial Public NotInheritable Class PanelFrm
         '
         'Menu_Help
         '
-        Me.Menu_Help.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.menuHelpVideosGettingStarted, Me.menuHelpVideosAllVideos, Me.menuHelpGettingStartedWindow, Me.menuHelpVideosGraphicsIntroduction, Me.Menu_Help_Videos_ThisProcVideo, Me.Menu_Help_DemoVideo, Me.Menu_Help_FeaturesVideo, Me.menuHelpVideosPlotFillsColorsGradients, Me.menuHelpVideosPlotAxesGridLines, Me.menuHelpVideosPlotGroupsSymbols, Me.menuHelpVideosPlotLegends, Me.menuHelpVideosPlotTitlesLabels, Me.menuHelpGuideMe, Me.Menu_Help_ThisProc, Me.Menu_Help_About, Me.Menu_Help_Support, Me.Menu_Help_LicenseKey, Me.Menu_Help_LoadExample, Me.menuHelpMoreHelp, Me.Menu_Help_ProcWindow, Me.Menu_Help_Citation, Me.Menu_Help_Updates, Me.Menu_Help_PurchaseInfo, Me.menuHelpContactUs, Me.menuHelpVideosProcWindow, Me.Menu_Help_GuideMe, Me.Menu_Help_MoreHelp, Me.Menu_Help_ContactUs, Me.Menu_Help_Videos_ProcWindow, Me.Menu_Help_Videos_GettingStarted, Me.Menu_Help_Videos_AllVideos, Me.Menu_Help_GettingStartedWindow, Me.Menu_Help_Videos_GraphicsIntroduction, Me.Menu_Help_Videos_PlotFillsColorsGradients, Me.Menu_Help_Videos_PlotAxesGridLines, Me.Menu_Help_Videos_PlotGroupsSymbols, Me.Menu_Help_Videos_PlotLegends, Me.Menu_Help_Videos_PlotTitlesLabels, Me.Menu_Help_SeeExamples})
+        Me.Menu_Help.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.menuHelpVideosGettingStarted, Me.menuHelpVideosAllVideos, Me.menuHelpGettingStartedWindow, Me.menuHelpVideosGraphicsIntroduction, Me.Menu_Help_Videos_ThisProcVideo, Me.Menu_Help_DemoVideo, Me.Menu_Help_FeaturesVideo, Me.menuHelpVideosPlotFillsColorsGradients, Me.menuHelpVideosPlotAxesGridLines, Me.menuHelpVideosPlotGroupsSymbols, Me.menuHelpVideosPlotLegends, Me.menuHelpVideosPlotTitlesLabels, Me.menuHelpGuideMe, Me.Menu_Help_ThisProc, Me.Menu_Help_About, Me.Menu_Help_Support, Me.Menu_Help_LicenseKey, Me.Menu_Help_LoadExample, Me.menuHelpMoreHelp, Me.Menu_Help_ProcWindow, Me.Menu_Help_Citation, Me.Menu_Help_Updates, Me.Menu_Help_PurchaseInfo, Me.menuHelpContactUs, Me.menuHelpVideosProcWindow, Me.Menu_Help_GuideMe, Me.Menu_Help_MoreHelp, Me.Menu_Help_ContactUs, Me.MenuItem3, Me.Menu_Help_Videos_GettingStarted, Me.Menu_Help_Videos_AllVideos, Me.Menu_Help_GettingStartedWindow, Me.Menu_Help_Videos_GraphicsIntroduction, Me.Menu_Help_Videos_PlotFillsColorsGradients, Me.Menu_Help_Videos_PlotAxesGridLines, Me.Menu_Help_Videos_PlotGroupsSymbols, Me.Menu_Help_Videos_PlotLegends, Me.Menu_Help_Videos_PlotTitlesLabels, Me.Menu_Help_SeeExamples})
         Me.Menu_Help.Name = "Menu_Help"
         '
         'Menu_Help_ThisProc
@@ -1777,41 +1743,20 @@ Partial Public NotInheritable Class PanelFrm
         '
         'Menu_File
         '
-        Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_New, Me.Menu_File_Open, Me.Menu_File_Close, Me.Menu_File_SaveSettingsToFile, Me.Menu_File_Exit, Me.Menu_File_LoadExample, Me.Menu_File_Options, Me.Menu_File_AutoSaveSettings, Me.Menu_File_Recent, Me.Menu_File_SaveAs_ExistingSession, Me.Menu_Files_MoveTo})
+        Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.HomeMenuItem, Me.EditMenuItem, Me.Menu_File_Open_SavedSessions, Me.ViewMenuItem, Me.RecentMenuItem, Me.OpenMenuItem, Me.MenuItemSecondary, Me.MenuItemNinth, Me.MenuItem182, Me.Menu_File_Recent, Me.Menu_File_SaveAs_ExistingSession, Me.Menu_Files_MoveTo})
         Me.Menu_File.Name = "Menu_File"
-        '
-        'Menu_File_New
-        '
-        Me.Menu_File_New.Name = "Menu_File_New"
-        '
-        'Menu_File_Open
-        '
-        Me.Menu_File_Open.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_Open_SavedSessions})
-        Me.Menu_File_Open.Name = "Menu_File_Open"
-        '
-        'Menu_File_Close
-        '
-        Me.Menu_File_Close.Name = "Menu_File_Close"
         '
         'MenuSeparator1
         '
         Me.MenuSeparator1.Name = "MenuSeparator1"
         '
-        'Menu_File_SaveSettingsToFile
-        '
-        Me.Menu_File_SaveSettingsToFile.Name = "Menu_File_SaveSettingsToFile"
-        '
         'MenuSeparator2
         '
         Me.MenuSeparator2.Name = "MenuSeparator2"
         '
-        'Menu_File_Exit
-        '
-        Me.Menu_File_Exit.Name = "Menu_File_Exit"
-        '
         'Menu_Run
         '
-        Me.Menu_Run.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Run_RunProc, Me.Menu_Run_Abort, Me.Menu_Run_OutputSettings, Me.Menu_Run_CreatePageBreaks})
+        Me.Menu_Run.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Run_RunProc, Me.Menu_Run_Abort, Me.MenuItem20, Me.MenuItem21})
         Me.Menu_Run.Name = "Menu_Run"
         '
         'Menu_Run_RunProc
@@ -1983,10 +1928,6 @@ Partial Public NotInheritable Class PanelFrm
         '
         Me.Menu_Run_Abort.Name = "Menu_Run_Abort"
         '
-        'Menu_File_LoadExample
-        '
-        Me.Menu_File_LoadExample.Name = "Menu_File_LoadExample"
-        '
         'LabelNC6
         '
         Me.LabelNC6.Name = "LabelNC6"
@@ -2017,16 +1958,8 @@ Partial Public NotInheritable Class PanelFrm
         '
         'ViewToolStripMenuItem
         '
-        Me.ViewToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_View_ToolBar, Me.Menu_View_ProcInfo, Me.Menu_View_HelpCenter})
+        Me.ViewToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuItemFourth, Me.MenuItemFifth, Me.MenuItem04})
         Me.ViewToolStripMenuItem.Name = "ViewToolStripMenuItem"
-        '
-        'Menu_View_ToolBar
-        '
-        Me.Menu_View_ToolBar.Name = "Menu_View_ToolBar"
-        '
-        'Menu_View_ProcInfo
-        '
-        Me.Menu_View_ProcInfo.Name = "Menu_View_ProcInfo"
         '
         'Menu_Help_MoreHelp
         '
@@ -2061,10 +1994,6 @@ Partial Public NotInheritable Class PanelFrm
         'ToolStripMenuItem2
         '
         Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
-        '
-        'Menu_File_Options
-        '
-        Me.Menu_File_Options.Name = "Menu_File_Options"
         '
         'ToolStripMenuItem6
         '
@@ -2186,10 +2115,6 @@ Partial Public NotInheritable Class PanelFrm
         '
         Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
         '
-        'Menu_Help_Videos_ProcWindow
-        '
-        Me.Menu_Help_Videos_ProcWindow.Name = "Menu_Help_Videos_ProcWindow"
-        '
         'ToolStripSeparator17
         '
         Me.ToolStripSeparator17.Name = "ToolStripSeparator17"
@@ -2213,10 +2138,6 @@ Partial Public NotInheritable Class PanelFrm
         'ToolStripSeparator19
         '
         Me.ToolStripSeparator19.Name = "ToolStripSeparator19"
-        '
-        'Menu_View_HelpCenter
-        '
-        Me.Menu_View_HelpCenter.Name = "Menu_View_HelpCenter"
         '
         'Menu_Help_Videos_GraphicsIntroduction
         '
@@ -2256,7 +2177,7 @@ Partial Public NotInheritable Class PanelFrm
         '
         'Context_Edit_Spreadsheet
         '
-        Me.Context_Edit_Spreadsheet.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Spreadsheet_Menu_Undo, Me.Spreadsheet_Menu_Redo, Me.Spreadsheet_Menu_Separator1, Me.Spreadsheet_Menu_Cut, Me.Spreadsheet_Menu_Copy, Me.Spreadsheet_Menu_Paste, Me.Spreadsheet_Menu_Separator2, Me.Spreadsheet_Menu_Delete, Me.Spreadsheet_Menu_Reset})
+        Me.Context_Edit_Spreadsheet.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Spreadsheet_Menu_Undo, Me.Spreadsheet_Menu_Redo, Me.Spreadsheet_Menu_Separator1, Me.MenuItem13, Me.MenuItem142, Me.MenuItem15, Me.Separator05, Me.MenuItem16, Me.MenuItem17})
         Me.Context_Edit_Spreadsheet.Name = "Context_Edit_Spreadsheet"
         '
         'Spreadsheet_Menu_Undo
@@ -2271,34 +2192,6 @@ Partial Public NotInheritable Class PanelFrm
         '
         Me.Spreadsheet_Menu_Separator1.Name = "Spreadsheet_Menu_Separator1"
         '
-        'Spreadsheet_Menu_Cut
-        '
-        Me.Spreadsheet_Menu_Cut.Name = "Spreadsheet_Menu_Cut"
-        '
-        'Spreadsheet_Menu_Copy
-        '
-        Me.Spreadsheet_Menu_Copy.Name = "Spreadsheet_Menu_Copy"
-        '
-        'Spreadsheet_Menu_Paste
-        '
-        Me.Spreadsheet_Menu_Paste.Name = "Spreadsheet_Menu_Paste"
-        '
-        'Spreadsheet_Menu_Separator2
-        '
-        Me.Spreadsheet_Menu_Separator2.Name = "Spreadsheet_Menu_Separator2"
-        '
-        'Spreadsheet_Menu_Delete
-        '
-        Me.Spreadsheet_Menu_Delete.Name = "Spreadsheet_Menu_Delete"
-        '
-        'Spreadsheet_Menu_Reset
-        '
-        Me.Spreadsheet_Menu_Reset.Name = "Spreadsheet_Menu_Reset"
-        '
-        'Menu_File_AutoSaveSettings
-        '
-        Me.Menu_File_AutoSaveSettings.Name = "Menu_File_AutoSaveSettings"
-        '
         'Menu_File_Recent
         '
         Me.Menu_File_Recent.Name = "Menu_File_Recent"
@@ -2306,14 +2199,6 @@ Partial Public NotInheritable Class PanelFrm
         'ToolStripMenuItem8
         '
         Me.ToolStripMenuItem8.Name = "ToolStripMenuItem8"
-        '
-        'Menu_Run_OutputSettings
-        '
-        Me.Menu_Run_OutputSettings.Name = "Menu_Run_OutputSettings"
-        '
-        'Menu_Run_CreatePageBreaks
-        '
-        Me.Menu_Run_CreatePageBreaks.Name = "Menu_Run_CreatePageBreaks"
         '
         'Menu_Tools_BoxCoxTransformation
         '
@@ -2454,20 +2339,12 @@ Partial Public NotInheritable Class PanelFrm
         '
         'Menu_Data_Filter
         '
-        Me.Menu_Data_Filter.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Data_Filter_Edit, Me.Menu_Data_Filter_Activate, Me.Menu_Data_Filter_HideRows})
+        Me.Menu_Data_Filter.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuItem56, Me.MenuItem60, Me.Menu_Data_Filter_HideRows})
         Me.Menu_Data_Filter.Name = "Menu_Data_Filter"
-        '
-        'Menu_Data_Filter_Edit
-        '
-        Me.Menu_Data_Filter_Edit.Name = "Menu_Data_Filter_Edit"
         '
         'ToolStripMenuItem61
         '
         Me.ToolStripMenuItem61.Name = "ToolStripMenuItem61"
-        '
-        'Menu_Data_Filter_Activate
-        '
-        Me.Menu_Data_Filter_Activate.Name = "Menu_Data_Filter_Activate"
         '
         'Menu_Data_Filter_HideRows
         '
@@ -2475,20 +2352,12 @@ Partial Public NotInheritable Class PanelFrm
         '
         'Menu_Data_GroupBy
         '
-        Me.Menu_Data_GroupBy.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Data_GroupBy_Edit, Me.Menu_Data_GroupBy_Activate})
+        Me.Menu_Data_GroupBy.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuItem66, Me.MenuItem70})
         Me.Menu_Data_GroupBy.Name = "Menu_Data_GroupBy"
-        '
-        'Menu_Data_GroupBy_Edit
-        '
-        Me.Menu_Data_GroupBy_Edit.Name = "Menu_Data_GroupBy_Edit"
         '
         'ToolStripSeparator170
         '
         Me.ToolStripSeparator170.Name = "ToolStripSeparator170"
-        '
-        'Menu_Data_GroupBy_Activate
-        '
-        Me.Menu_Data_GroupBy_Activate.Name = "Menu_Data_GroupBy_Activate"
         '
         'PanelNC222
         '
@@ -2526,10 +2395,6 @@ Partial Public NotInheritable Class PanelFrm
         '
         Me.LabelSecondary.Name = "LabelSecondary"
         '
-        'MenuItem19
-        '
-        Me.MenuItem19.Name = "MenuItem19"
-        '
         'CustomPopup36
         '
         Me.CustomPopup36.Name = "CustomPopup36"
@@ -2557,10 +2422,6 @@ Partial Public NotInheritable Class PanelFrm
         'MenuItem60
         '
         Me.MenuItem60.Name = "MenuItem60"
-        '
-        'MenuItem62
-        '
-        Me.MenuItem62.Name = "MenuItem62"
         '
         'MenuItem66
         '
@@ -2617,14 +2478,6 @@ Partial Public NotInheritable Class PanelFrm
         'ButtonOrange01
         '
         Me.ButtonOrange01.Name = "ButtonOrange01"
-        '
-        'HelpMenuItem
-        '
-        Me.HelpMenuItem.Name = "HelpMenuItem"
-        '
-        'MenuItemPrimary
-        '
-        Me.MenuItemPrimary.Name = "MenuItemPrimary"
         '
         'PrintButton
         '
@@ -2742,10 +2595,6 @@ Partial Public NotInheritable Class PanelFrm
         '
         Me.OrangeButton5.Name = "OrangeButton5"
         '
-        'DocumentationCheckBox
-        '
-        Me.DocumentationCheckBox.Name = "DocumentationCheckBox"
-        '
         'MenuItem04
         '
         Me.MenuItem04.Name = "MenuItem04"
@@ -2770,10 +2619,6 @@ Partial Public NotInheritable Class PanelFrm
         '
         Me.TitleLabel.Name = "TitleLabel"
         '
-        'MenuItem11
-        '
-        Me.MenuItem11.Name = "MenuItem11"
-        '
         'MenuItem13
         '
         Me.MenuItem13.Name = "MenuItem13"
@@ -2790,10 +2635,6 @@ Partial Public NotInheritable Class PanelFrm
         '
         Me.MenuItem16.Name = "MenuItem16"
         '
-        'MenuItem12
-        '
-        Me.MenuItem12.Name = "MenuItem12"
-        '
         'MenuItem17
         '
         Me.MenuItem17.Name = "MenuItem17"
@@ -2805,10 +2646,6 @@ Partial Public NotInheritable Class PanelFrm
         'Panel4
         '
         Me.Panel4.Name = "Panel4"
-        '
-        'ToolsMenuItem
-        '
-        Me.ToolsMenuItem.Name = "ToolsMenuItem"
         '
         'LabelTertiary
         '
@@ -3092,7 +2929,6 @@ Partial Public NotInheritable Class PanelFrm
         Me.Controls.Add(Me.ButtonOrange02)
         Me.Controls.Add(Me.OrangeButton6)
         Me.Controls.Add(Me.OrangeButton5)
-        Me.Controls.Add(Me.DocumentationCheckBox)
         Me.Controls.Add(Me.CurvedPanel4)
         Me.Controls.Add(Me.Panel9)
         Me.Controls.Add(Me.RightCurvedPanel)

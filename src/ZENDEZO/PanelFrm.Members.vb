@@ -24,9 +24,9 @@ Partial Public NotInheritable Class PanelFrm
         Return Menu_Help_Videos_AllVideos
     End Function
 
-    ''' <summary>The Help, Videos, procedure window menu item.</summary>
+    ''' <summary>The Help item whose Tag holds the procedure's Instructions target.</summary>
     Friend Function GetExamplesMenuItem() As System.Windows.Forms.ToolStripMenuItem
-        Return Menu_Help_Videos_ProcWindow
+        Return MenuItem3
     End Function
 
     ''' <summary>The Help, Videos, graphics introduction menu item.</summary>

@@ -19,13 +19,8 @@ Partial Public NotInheritable Class PanelFrm
     ''' </summary>
     Friend WithEvents ToolbarPanel As RenlevoControls.PanelNC
     Friend WithEvents Menu_File As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_File_New As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_File_Open As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_File_Close As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuSeparator1 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents Menu_File_SaveSettingsToFile As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuSeparator2 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents Menu_File_Exit As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Menu_Run As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Menu_Run_RunProc As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SpacerTop As RenlevoControls.PanelNC
@@ -70,7 +65,6 @@ Partial Public NotInheritable Class PanelFrm
     Friend WithEvents Btn_Run As RenlevoControls.ButtonGreen
     Friend WithEvents Btn_Abort As RenlevoControls.ButtonRed
     Friend WithEvents Menu_Run_Abort As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_File_LoadExample As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents LabelNC6 As RenlevoControls.LabelNC
     Friend WithEvents Panel_ProcInfo As RenlevoControls.PanelNC
     Friend WithEvents PanelCurved45 As RenlevoControls.PanelCurvedNC
@@ -79,8 +73,6 @@ Partial Public NotInheritable Class PanelFrm
     Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
     Friend WithEvents Label_ProcName As RenlevoControls.LabelNC
     Friend WithEvents ViewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_View_ToolBar As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_View_ProcInfo As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Menu_Help_MoreHelp As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripSeparator
@@ -89,7 +81,6 @@ Partial Public NotInheritable Class PanelFrm
     Friend WithEvents ToolStripSeparator54 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents Menu_Help_ContactUs As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents Menu_File_Options As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents Menu_UpdateNotes As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem71 As System.Windows.Forms.ToolStripSeparator
@@ -120,14 +111,12 @@ Partial Public NotInheritable Class PanelFrm
     Friend WithEvents Btn_ShowHideToolbar As RenlevoControls.ButtonOrange
     Friend WithEvents ToolStripSeparator16 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_Help_Videos_ProcWindow As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator17 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents Menu_Help_Videos_GettingStarted As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator18 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents Menu_Help_Videos_AllVideos As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Menu_Help_GettingStartedWindow As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator19 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents Menu_View_HelpCenter As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Menu_Help_Videos_GraphicsIntroduction As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Btn_HelpCenter_ProcVideo As RenlevoControls.ButtonOrange
     Friend WithEvents Menu_Help_Videos_PlotFillsColorsGradients As System.Windows.Forms.ToolStripMenuItem
@@ -141,17 +130,8 @@ Partial Public NotInheritable Class PanelFrm
     Friend WithEvents Spreadsheet_Menu_Undo As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Spreadsheet_Menu_Redo As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Spreadsheet_Menu_Separator1 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents Spreadsheet_Menu_Cut As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Spreadsheet_Menu_Copy As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Spreadsheet_Menu_Paste As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Spreadsheet_Menu_Separator2 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents Spreadsheet_Menu_Delete As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Spreadsheet_Menu_Reset As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_File_AutoSaveSettings As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Menu_File_Recent As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem8 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents Menu_Run_OutputSettings As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_Run_CreatePageBreaks As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Menu_Tools_BoxCoxTransformation As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents P_300_BoxCoxSingle3 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents P_301_BoxCoxMultiGroup3 As System.Windows.Forms.ToolStripMenuItem
@@ -187,14 +167,10 @@ Partial Public NotInheritable Class PanelFrm
     Friend WithEvents StatusBtn_Filter As RenlevoControls.ButtonOrange
     Friend WithEvents Menu_Data As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Menu_Data_Filter As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_Data_Filter_Edit As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem61 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents Menu_Data_Filter_Activate As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Menu_Data_Filter_HideRows As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Menu_Data_GroupBy As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Menu_Data_GroupBy_Edit As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator170 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents Menu_Data_GroupBy_Activate As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PanelNC222 As RenlevoControls.PanelNC
     Friend WithEvents PanelNC223 As RenlevoControls.PanelNC
     Friend WithEvents ToolStripMenuItem79 As System.Windows.Forms.ToolStripSeparator

@@ -2,6 +2,7 @@
 ''' A report that a procedure writes shows its numbers in the report window (the text control of
 ''' GlobalSettings.LastOutputForm, set up by AutoReportModule.InitializeOutputFrames) and is saved
 ''' through the window's file handler: procedure 172, the 2 x 2 table of counts typed into its panel.
+''' The window's View menu and toolbar step through the report's pages and set its zoom.
 ''' </summary>
 Public Class ReportWindowTests
 
@@ -56,6 +57,87 @@ Public Class ReportWindowTests
         Finally
             RemoveHandler System.Windows.Forms.Application.ThreadException, keepFault
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' View > Next page steps the caret a page on through a report of several pages, and the
+    ''' toolbar's previous-page button (CopyButton, through DispatchToolbarClick) steps it back.
+    ''' </summary>
+    <Fact>
+    Public Sub PageStepsMoveTheCaretAPageAtATime()
+        Dim frm As ZENDEZO.OutputFrm = ShownReportWindow()
+        frm.textControl1.Text = String.Join(vbLf, Enumerable.Range(1, 300).Select(Function(i) "line " & i))
+        Assert.True(frm.textControl1.Pages >= 3)
+        Dim nextPage As System.Windows.Forms.ToolStripItem = frm.PrintMenuItem
+        Assert.Contains(nextPage, frm.Menu_View.DropDownItems.Cast(Of System.Windows.Forms.ToolStripItem)())
+
+        nextPage.PerformClick()
+        nextPage.PerformClick()
+        Assert.Equal(3, frm.textControl1.InputPosition.Page)
+        Click(frm.CopyButton)
+        Assert.Equal(2, frm.textControl1.InputPosition.Page)
+    End Sub
+
+    ''' <summary>
+    ''' The zoom buttons beside the zoom box step the zoom by 10 % (a press and release of the
+    ''' plus button, then of the minus button), the box showing it; View > Fit to width sizes the
+    ''' page to the text control's width at the screen's pixels per inch, and its toolbar button is
+    ''' then off.
+    ''' </summary>
+    <Fact>
+    Public Sub ZoomButtonsStepTheZoomAndFitToWidthFitsThePage()
+        ' The start reads the screen's pixels per inch from the procedure window; the paper is A4
+        ' upright, the settings' first choice.
+        Using screen As System.Drawing.Graphics = AppHost.Forms.GetPanelForm().CreateGraphics()
+            GlobalSettings.CurrentUserInfo.DpiX = screen.DpiX
+        End Using
+        GlobalSettings.CurrentTemplate = AutoReportModule.ReportSettings.A4
+        GlobalSettings.CurrentTemplateStyle = AutoReportModule.Orientation2.Portrait
+        Dim frm As ZENDEZO.OutputFrm = ShownReportWindow()
+
+        PressAndRelease(frm, frm.SettingsButton)
+        Assert.Equal(110, frm.textControl1.ZoomFactor)
+        Assert.Equal("110%", frm.FormatComboBox.Text)
+        PressAndRelease(frm, frm.NavButton)
+        Assert.Equal(100, frm.textControl1.ZoomFactor)
+        Assert.Equal("100%", frm.FormatComboBox.Text)
+
+        frm.textControl1.Width = 800
+        frm.SettingsMenuItem.PerformClick()
+        ' The window shows an A4 page 9.7 inches across.
+        Assert.Equal(CInt(800 / (0.097 * GlobalSettings.CurrentUserInfo.DpiX)), frm.textControl1.ZoomFactor)
+        Assert.False(frm.BrowseButton.Enabled)
+    End Sub
+
+    ''' <summary>
+    ''' The report window as the start makes it (AutoReportModule.InitializeOutputFrames), its Load
+    ''' stopped at HelpMenuHandlers.AttachMenuHandlers; the fault is handled, as .NET lets the user
+    ''' go on.
+    ''' </summary>
+    Private Shared Function ShownReportWindow() As ZENDEZO.OutputFrm
+        Dim keepFault As Threading.ThreadExceptionEventHandler = Sub(sender, e) Return
+        AddHandler System.Windows.Forms.Application.ThreadException, keepFault
+        Try
+            AutoReportModule.InitializeOutputFrames()
+        Finally
+            RemoveHandler System.Windows.Forms.Application.ThreadException, keepFault
+        End Try
+        Return GlobalSettings.LastOutputForm
+    End Function
+
+    ''' <summary>A click on a toolbar button of the hidden window, as the button raises it.</summary>
+    Private Shared Sub Click(ByVal button As System.Windows.Forms.Control)
+        GetType(System.Windows.Forms.Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(button, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
+    ''' A press of a zoom button, released before its repeat starts: the release is queued, and the
+    ''' press handler's loop takes it in (Application.DoEvents) and stops.
+    ''' </summary>
+    Private Shared Sub PressAndRelease(ByVal frm As ZENDEZO.OutputFrm, ByVal button As System.Windows.Forms.Control)
+        Dim raise = Sub(name As String) GetType(System.Windows.Forms.Control).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(button, {New System.Windows.Forms.MouseEventArgs(System.Windows.Forms.MouseButtons.Left, 1, 1, 1, 0)})
+        frm.BeginInvoke(Sub() raise("OnMouseUp"))
+        raise("OnMouseDown")
     End Sub
 
 End Class
