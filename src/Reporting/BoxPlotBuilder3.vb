@@ -37,15 +37,18 @@ Namespace Reporting
 
 		Private Sub DrawCharts()
 			DrawEachChart(panelObjs, formType = ZENDEZO.Enums._FormType.BarChartFrm2,
-				Sub(plotIn) BarChartRenderer.ShowPlotEditor(formType, plotKind, plotIn.SPL.NumRows, plotIn, plotCount, plotNames, panelObjs(6).V(0), CInt(panelObjs(7).V(0)), panel))
+				Sub(ByRef plotIn As LegendDrawing.BoxPlotInStructure) BarChartRenderer.ShowPlotEditor(formType, plotKind, plotIn.SPL.NumRows, plotIn, plotCount, plotNames, panelObjs(6).V(0), CInt(panelObjs(7).V(0)), panel))
 		End Sub
+
+		''' <summary>What each chart's data are handed to, by reference: Mono passes no structure this large by value through a delegate.</summary>
+		Friend Delegate Sub ShowChart(ByRef plotIn As LegendDrawing.BoxPlotInStructure)
 
 		''' <summary>
 		''' Reads the chart panel (label variable in slot 2) and hands show each chart's data: all
 		''' variables as the second factor of one chart when twoFactors, else one chart a variable,
 		''' polling for cancel between them.
 		''' </summary>
-		Friend Shared Sub DrawEachChart(ByVal panelObjs As Reporting2.PanelObjType(), ByVal twoFactors As Boolean, ByVal show As Action(Of LegendDrawing.BoxPlotInStructure))
+		Friend Shared Sub DrawEachChart(ByVal panelObjs As Reporting2.PanelObjType(), ByVal twoFactors As Boolean, ByVal show As ShowChart)
 			Dim table As ChartTable
 			If Not ReadChartTable(panelObjs, 2, table) Then Return
 			If twoFactors Then
