@@ -867,6 +867,9 @@ Partial Friend NotInheritable Class ChartBuilder2
 
         '
         '-------------------------------------------------------------------
+        _parameters.ChartType = 1
+        Call CalculateXbarLimits()
+        Call CountRunExceptions()
         _parameters.ChartType = 0
         Call ComputeControlLimits()
 

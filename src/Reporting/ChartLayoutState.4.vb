@@ -850,6 +850,9 @@ Namespace Reporting
 			_xbarParams.REWMAmin = 1.7E+308
 			_xbarParams.REWMAmax = -1.7E+308
 			_minRulerCount = 1
+			_xbarParams.ChartType = 1
+			ComputeXbarBounds()
+			CountRunExceptions()
 			_xbarParams.ChartType = 0
 			
 			ComputeChartLimits()

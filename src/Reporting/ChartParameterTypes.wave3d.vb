@@ -2,8 +2,15 @@ Namespace Reporting
 Partial Friend Module ChartParameterTypes
 
     Partial Public Structure QCXbarParmsType
-        ''' <summary>The second subgroup means, beside axbar.</summary>
-        Public bxbar() As Double
+        ''' <summary>The slope of each segment's trend line beside its intercept axbar (a + b x row), read and written under this name too: ScaledXBarHigh.</summary>
+        Public Property bxbar As Double()
+            Get
+                Return ScaledXBarHigh
+            End Get
+            Set(value As Double())
+                ScaledXBarHigh = value
+            End Set
+        End Property
 
         ''' <summary>The capability bins, read and written under this name too: LimitBins.</summary>
         Public Property bin As LimitsType(,)
