@@ -340,7 +340,7 @@ Partial Module LogLinearModels
         Public Group1Title As String
         Public Group2Label As String
         Public Group2Title As String
-        Public Ha1 As Double
+        Public Ha1 As String
         Public HasFreqVar As Integer
         Public HeaderLabel1 As String
         Public HeaderLabel2 As String
@@ -349,11 +349,19 @@ Partial Module LogLinearModels
         Public HETitle1 As Double
         Public HETitle2 As Double
         Public hj As Integer
-        Public Ho1 As Double
+        Public Ho1 As String
         Public HorizontalLines As Double
         Public HTypes() As AnalysisModels.HypoType
         Public Hyp As TslsDefinitions.P2ScoreType
-        Public Hypo() As Double
+        ''' <summary>The table of hypothesis results under the name the two-proportion procedure sizes it by: HypoTestTable.</summary>
+        Public Property Hypo As AnalysisModels.HypoType()
+            Get
+                Return HypoTestTable
+            End Get
+            Set(value As AnalysisModels.HypoType())
+                HypoTestTable = value
+            End Set
+        End Property
         Public HypoCount As Integer
         Public HypoTable As AnalysisModels.HypoType()
         Public HypoTestTable() As AnalysisModels.HypoType
@@ -572,7 +580,15 @@ Partial Module LogLinearModels
         Public NumEff As Double
         Public NumEffB As Double
         Public NumEffPT As Double
-        Public NumHyps As Integer
+        ''' <summary>The last row of the hypothesis table, set as MaxAllowed.</summary>
+        Public Property NumHyps As Integer
+            Get
+                Return MaxAllowed
+            End Get
+            Set(value As Integer)
+                MaxAllowed = value
+            End Set
+        End Property
         Public Numler As String
         Public nzfixed As Double
         Public oagreet As Double
