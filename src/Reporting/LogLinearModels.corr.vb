@@ -564,9 +564,9 @@ Partial Module LogLinearModels
         Public nS2aparent As Double
         Public nS2comp As Double
         Public nS2parent As Double
-        Public NsLine1 As Double
-        Public NsLine2 As Double
-        Public NsLine3 As Double
+        Public NsLine1 As String
+        Public NsLine2 As String
+        Public NsLine3 As String
         Public nTOST As Double
         Public nUCLacomp As Double
         Public nUCLadif As Double
@@ -757,9 +757,9 @@ Partial Module LogLinearModels
         Public RRICI As TslsDefinitions.P2ScoreType
         Public RRU As TslsDefinitions.P2ScoreType
         Public RSD As RSDRecord
-        Public RsLine1 As Double
-        Public RsLine2 As Double
-        Public RsLine3 As Double
+        Public RsLine1 As String
+        Public RsLine2 As String
+        Public RsLine3 As String
         Public ScaleLabel As String
         Public Scheme As Integer
         Public Score As TslsDefinitions.P2ScoreType
