@@ -123,4 +123,18 @@ Friend Module ProcedureRun
         GlobalSettings.PageDimension.FillSymbols()
     End Sub
 
+    ''' <summary>
+    ''' The data window emptied as the start leaves it, each array typed into its own column from
+    ''' row 1, and the report windows a run writes to.
+    ''' </summary>
+    Friend Sub TypeColumns(ParamArray columns()() As Double)
+        Dim grid As ZENDEZO.GrdFrm = StartWithEmptySheet()
+        For col As Integer = 0 To columns.Length - 1
+            For row As Integer = 0 To columns(col).Length - 1
+                grid.Sheet.SetValue(row, col, columns(col)(row))
+            Next
+        Next
+        OpenReportWindows()
+    End Sub
+
 End Module
