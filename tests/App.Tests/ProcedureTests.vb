@@ -2,7 +2,10 @@
 ''' The two-sample t-test (procedure 414, TwoSampleReport): a response column and a group column
 ''' typed into the data window, the procedure window's panel pointing at them, and the report window
 ''' showing each group's count, mean and standard deviation and the t-test's difference, standard
-''' error, t, df and probability.
+''' error, t, df and probability. The same panel runs the two-sample tests against a margin
+''' (non-inferiority 316, BoxPlotReport; equivalence 317, BoxPlotBuilder); the paired tests
+''' against a margin (equivalence 312, TTestPairedEq; non-inferiority 313, TTestPairedNI) and the
+''' Bland-Altman limits of agreement (307, BlandAltmanReport) read two columns of pairs.
 ''' </summary>
 Public Class ProcedureTests
 
@@ -49,5 +52,134 @@ Public Class ProcedureTests
         Assert.Equal(0.134, result.Unequal.TprobBoth, 4)
         Assert.Equal(0.067, result.Unequal.TprobUpper, 4)
     End Sub
+
+    <Fact>
+    Public Sub TwoSampleNonInferiorityTestShiftsTheDifferenceByTheMargin()
+        ' The groups of TwoSampleTTestPanel: difference 6 - 3 = 3, standard error 1 on 8 df. A
+        ' margin of 4 puts the bound at -4, so t = (3 + 4) / 1 = 7 and P(T8 > 7) = 5.6319275E-05.
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.TwoSampleTTestPanel()
+        panel.PanelObjects(69).V(0) = "4"
+
+        Dim procId As Integer = 316
+        Dim newProc As New BoxPlotReport
+        newProc.RunBreakAnalysis(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        ' The test row's cells side by side: margin, difference, standard error, t, df, probability.
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("431785.631927456", report)
+    End Sub
+
+    <Fact>
+    Public Sub TwoSampleEquivalenceTestTakesTheLargerOfItsTwoOneSidedProbabilities()
+        ' The same groups with equivalence limits -4 and 4: the lower test gives t = 7 and
+        ' P(T8 > 7) = 5.6319275E-05; the upper test gives t = (3 - 4) / 1 = -1 and P(T8 < -1) =
+        ' 0.17329675, which is also the probability of the equivalence test.
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.TwoSampleTTestPanel()
+        panel.PanelObjects(69).V(0) = "4"
+
+        Dim procId As Integer = 317
+        Dim newProc As New BoxPlotBuilder
+        newProc.InitializePanel(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("-431785.631927456", report)
+        Assert.Contains("431-180.1732967535", report)
+    End Sub
+
+    <Fact>
+    Public Sub PairedEquivalenceTestRunsBothOneSidedTestsOnTheDifferences()
+        ' Pairs (10, 9), (12, 12), (14, 12), (16, 15), (18, 17): differences 1, 0, 2, 1, 1 with
+        ' mean 1 and standard deviation Sqrt(2 / 4) = 0.70710678, standard error 0.31622777 on
+        ' 4 df. Against the limits -3 and 3: t = 4 / 0.31622777 = 12.649111 with P(T4 > t) =
+        ' 0.00011246023, and t = -2 / 0.31622777 = -6.3245553 with P(T4 < t) = 0.0015991011.
+        Dim panel As ZENDEZO.PanelFrm = PairedMarginPanel()
+
+        Dim procId As Integer = 312
+        Dim newProc As New TTestPairedEq
+        newProc.RunAnalysis(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        ' Rows of the test table: bound, mean difference, standard error, t, probability.
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("10.70710678118654", report)
+        Assert.Contains("10.3162277660168", report)
+        Assert.Contains("12.649110640673", report)
+        Assert.Contains("0.000112460232219", report)
+        Assert.Contains("-6.3245553203367", report)
+        Assert.Contains("0.0015991010761", report)
+    End Sub
+
+    <Fact>
+    Public Sub PairedNonInferiorityTestTakesTheBoundTheMarginBelowZero()
+        ' The pairs above with a margin of 3, higher values better: the bound is -3, so the one
+        ' test is t = 12.649111 with P(T4 > t) = 0.00011246023, and no upper test is written.
+        Dim panel As ZENDEZO.PanelFrm = PairedMarginPanel()
+
+        Dim procId As Integer = 313
+        Dim newProc As New TTestPairedNI
+        newProc.RunBlandAltmanAnalysis(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("-310.3162277660168", report)
+        Assert.Contains("12.649110640673", report)
+        Assert.Contains("0.000112460232219", report)
+        Assert.DoesNotContain("-6.3245553203367", report)
+    End Sub
+
+    <Fact>
+    Public Sub BlandAltmanLimitsOfAgreementCarryTheirOwnConfidenceLimits()
+        ' Method A 10 12 14 16 18 and method B 11 12 16 15 20: differences -1 0 -2 1 -2, mean
+        ' -0.8, variance 6.8 / 4 = 1.7 (SD 1.3038405). The lower limit of agreement is -0.8 -
+        ' 1.96 * 1.3038405 = -3.3555273; its standard error Sqrt(s^2 / n + 1.96^2 s^2 /
+        ' (2 (n - 1))) = Sqrt(0.34 + 0.81634) = 1.0753325, and with t(0.975, 4) = 2.7764451 its
+        ' lower confidence limit is -3.3555273 - 2.9856017 = -6.3411290.
+        ProcedureRun.TypeColumns({10, 12, 14, 16, 18}, {11, 12, 16, 15, 20})
+        ' The slots panel 307 (DialogLayouts2) fills and its entry reads: one set of pairs (14),
+        ' methods in columns 1 and 2 (16, 17), 95% limits (53), 1.96 standard deviations (51),
+        ' alpha 0.05 (41), the descriptive, agreement and normality tables (21, 22, 40).
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(69)
+        panel.PanelObjects(16).V(0) = "1"
+        panel.PanelObjects(17).V(0) = "2"
+        panel.PanelObjects(53).V(0) = "95"
+        panel.PanelObjects(51).V(0) = "1.96"
+        panel.PanelObjects(41).V(0) = "0.05"
+        For Each checkSlot As Integer In {21, 22, 40}
+            panel.PanelObjects(checkSlot).V(0) = 1
+        Next
+
+        Dim procId As Integer = 307
+        Dim newProc As New BlandAltmanReport
+        newProc.GenerateReport(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        ' The lower limit row: N, limit, its standard error, lower confidence limit.
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("5-3.3555273428394", report)
+        Assert.Contains("1.0753325067159", report)
+        Assert.Contains("-6.341129017570", report)
+    End Sub
+
+    ''' <summary>
+    ''' The paired tests' data and panel (TTestMarginReport's slots, PageBuilder2 cases 312 and
+    ''' 313): pairs (10, 9), (12, 12), (14, 12), (16, 15), (18, 17) in columns 1 and 2, a margin
+    ''' of 3 with higher values better, 95% limits, alpha 0.05, the descriptive statistics and
+    ''' the test.
+    ''' </summary>
+    Private Shared Function PairedMarginPanel() As ZENDEZO.PanelFrm
+        ProcedureRun.TypeColumns({10, 12, 14, 16, 18}, {9, 12, 12, 15, 17})
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(64)
+        panel.PanelObjects(16).V(0) = "1"
+        panel.PanelObjects(17).V(0) = "2"
+        panel.PanelObjects(45).V(0) = "3"
+        panel.PanelObjects(53).V(0) = "95"
+        panel.PanelObjects(46).V(0) = "0.05"
+        panel.PanelObjects(41).V(0) = "0.05"
+        panel.PanelObjects(21).V(0) = 1
+        panel.PanelObjects(22).V(0) = 1
+        Return panel
+    End Function
 
 End Class

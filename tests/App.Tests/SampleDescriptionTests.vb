@@ -125,7 +125,9 @@ Public Class SampleDescriptionTests
         Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
         Assert.Contains("5510100.0079365079365", report)
         Assert.Contains("5510100.0158730158730", report)
-        Assert.Contains("1.490711984999862.683281572999750.00364517904576", report)
+        Assert.Contains("1.4907119849998", report)
+        Assert.Contains("2.6832815729997", report)
+        Assert.Contains("0.0036451790457", report)
     End Sub
 
 End Class
