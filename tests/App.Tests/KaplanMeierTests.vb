@@ -1,7 +1,8 @@
 ''' <summary>
 ''' The Kaplan-Meier procedure (procedure 150, ClusterReportWriter): times and censor codes typed
 ''' into the data window, the procedure window's panel pointing at them, and the report window
-''' listing the product-limit survival and its standard error at each failure time.
+''' listing the product-limit survival and its standard error at each failure time; and the same
+''' estimate for values below a detection limit (non-detects, procedure 262).
 ''' </summary>
 Public Class KaplanMeierTests
 
@@ -59,6 +60,47 @@ Public Class KaplanMeierTests
         Assert.Contains("3312", report)
         Assert.Contains("40.30.2387467", report)
         Assert.Contains("50114", report)
+    End Sub
+
+    <Fact>
+    Public Sub NonDetectsEstimateTheDistributionOnFlippedTimes()
+        ' The same times and codes read as non-detects (procedure 262, PanelReportBuilder): the
+        ' times are flipped below a constant, so the largest value is the first failure. Flipped,
+        ' 5, 4, 2 and 1 fail and 3 is censored, and the product-limit steps are those above in
+        ' reverse: at 5 (5 at risk) 0.8 with Greenwood SE 0.1788854; at 4 (4 at risk) 0.6, SE
+        ' 0.2190890; at 2 (2 at risk) 0.3, SE 0.2387467.
+        ProcedureRun.TypeColumns({1, 2, 3, 4, 5}, {1, 1, 0, 1, 1})
+        ' The slots its panel (FormLayouts3, page 262) shares with layout 150: time column 1,
+        ' censor column 2 with failure code 1 and censor code 0, no group or frequency column,
+        ' the default reporting times (11), 95% limits and the survival table (60).
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(221)
+        For Each textSlot As Integer In {2, 7, 8, 11}
+            panel.PanelObjects(textSlot).V(0) = ""
+        Next
+        panel.PanelObjects(1).V(0) = "1"
+        panel.PanelObjects(3).V(0) = "2"
+        panel.PanelObjects(4).V(0) = "1"
+        panel.PanelObjects(5).V(0) = "0"
+        panel.PanelObjects(84).V(0) = "0.05"
+        panel.PanelObjects(60).V(0) = 1
+
+        ' The row limit of the options window, set as a user sets it (see above).
+        Dim rowLimit As Integer = GlobalSettings.DefaultRowHeight
+        GlobalSettings.DefaultRowHeight = 100
+        Try
+            Dim procId As Integer = 262
+            Dim newProc As New PanelReportBuilder
+            newProc.LoadPanelData(procId, panel.PanelObjects, panel)
+        Finally
+            GlobalSettings.DefaultRowHeight = rowLimit
+        End Try
+        GlobalSettings.IsProbabilityCalculated = False
+
+        ' Time, estimate and standard error side by side.
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("50.80.1788854381", report)
+        Assert.Contains("40.60.2190890230", report)
+        Assert.Contains("20.30.2387467277", report)
     End Sub
 
 End Class

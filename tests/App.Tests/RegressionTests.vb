@@ -5,7 +5,8 @@
 ''' period differences with its pooled standard deviation, standard error, t and confidence limits,
 ''' a stratum mean with its standard error, and the test table's probability. The simple linear
 ''' regression (procedure 153, RegressionReport7): its fit, and the residual statistics built from
-''' each row's diagnostics.
+''' each row's diagnostics. The life-data regression (procedure 263, LifeDataAnalyzer): a
+''' lognormal fit of failure times on a predictor.
 ''' </summary>
 Public Class RegressionTests
 
@@ -151,6 +152,44 @@ Public Class RegressionTests
         Assert.Contains("7.2818877551020", report)
         Assert.Contains("5.464285714285723.2", report)
         Assert.Contains("-0.2136479591836", report)
+    End Sub
+
+    <Fact>
+    Public Sub LifeDataRegressionFitsTheLognormalModelByMaximumLikelihood()
+        ' Failure times 2 3 5 7 11 13 4 9 at stress 1 1 2 2 3 3 1 2, all failed. With no censored
+        ' rows the lognormal fit is least squares on Ln(t): mean stress 1.875, Sxx 4.875, Sxy
+        ' 3.5214747, so the slope is 0.7223538 and the intercept 1.7366839 - 0.7223538 * 1.875 =
+        ' 0.3822705; the maximum-likelihood scale is Sqrt(SSE / n) = Sqrt(0.4704156 / 8) =
+        ' 0.2424911.
+        ProcedureRun.TypeColumns({2, 3, 5, 7, 11, 13, 4, 9}, {1, 1, 2, 2, 3, 3, 1, 2}, {1, 1, 1, 1, 1, 1, 1, 1})
+        ' The slots procedure 263's panel (FormLayouts3, page 263) fills and its entry reads: time
+        ' column 1, predictor column 2, status column 3 with failure code 1, no stress, interval,
+        ' weight or percentile entries, the lognormal distribution (160 = 3), 95% limits, the
+        ' iteration limits and the estimates table (59).
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(173)
+        For Each textSlot As Integer In {5, 10, 15, 155, 158}
+            panel.PanelObjects(textSlot).V(0) = ""
+        Next
+        panel.PanelObjects(1).V(0) = "1"
+        panel.PanelObjects(4).V(0) = "2"
+        panel.PanelObjects(3).V(0) = "3"
+        panel.PanelObjects(156).V(0) = "1"
+        panel.PanelObjects(160).V(0) = 3
+        panel.PanelObjects(8).V(0) = "0.05"
+        panel.PanelObjects(12).V(0) = "100"
+        panel.PanelObjects(13).V(0) = "0.000001"
+        panel.PanelObjects(59).V(0) = 1
+
+        Dim procId As Integer = 263
+        Dim newProc As New LifeDataAnalyzer
+        newProc.LoadParameters(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        ' The estimate rows begin with the intercept, the slope and the scale.
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("0.3822705", report)
+        Assert.Contains("0.7223538", report)
+        Assert.Contains("0.2424911", report)
     End Sub
 
 End Class
