@@ -340,7 +340,7 @@ Partial Module LogLinearModels
         Public Group1Title As String
         Public Group2Label As String
         Public Group2Title As String
-        Public Ha1 As Double
+        Public Ha1 As String
         Public HasFreqVar As Integer
         Public HeaderLabel1 As String
         Public HeaderLabel2 As String
@@ -349,11 +349,19 @@ Partial Module LogLinearModels
         Public HETitle1 As Double
         Public HETitle2 As Double
         Public hj As Integer
-        Public Ho1 As Double
+        Public Ho1 As String
         Public HorizontalLines As Double
         Public HTypes() As AnalysisModels.HypoType
         Public Hyp As TslsDefinitions.P2ScoreType
-        Public Hypo() As Double
+        ''' <summary>The table of hypothesis results under the name the two-proportion procedure sizes it by: HypoTestTable.</summary>
+        Public Property Hypo As AnalysisModels.HypoType()
+            Get
+                Return HypoTestTable
+            End Get
+            Set(value As AnalysisModels.HypoType())
+                HypoTestTable = value
+            End Set
+        End Property
         Public HypoCount As Integer
         Public HypoTable As AnalysisModels.HypoType()
         Public HypoTestTable() As AnalysisModels.HypoType
@@ -556,9 +564,9 @@ Partial Module LogLinearModels
         Public nS2aparent As Double
         Public nS2comp As Double
         Public nS2parent As Double
-        Public NsLine1 As Double
-        Public NsLine2 As Double
-        Public NsLine3 As Double
+        Public NsLine1 As String
+        Public NsLine2 As String
+        Public NsLine3 As String
         Public nTOST As Double
         Public nUCLacomp As Double
         Public nUCLadif As Double
@@ -572,7 +580,15 @@ Partial Module LogLinearModels
         Public NumEff As Double
         Public NumEffB As Double
         Public NumEffPT As Double
-        Public NumHyps As Integer
+        ''' <summary>The last row of the hypothesis table, set as MaxAllowed.</summary>
+        Public Property NumHyps As Integer
+            Get
+                Return MaxAllowed
+            End Get
+            Set(value As Integer)
+                MaxAllowed = value
+            End Set
+        End Property
         Public Numler As String
         Public nzfixed As Double
         Public oagreet As Double
@@ -741,9 +757,9 @@ Partial Module LogLinearModels
         Public RRICI As TslsDefinitions.P2ScoreType
         Public RRU As TslsDefinitions.P2ScoreType
         Public RSD As RSDRecord
-        Public RsLine1 As Double
-        Public RsLine2 As Double
-        Public RsLine3 As Double
+        Public RsLine1 As String
+        Public RsLine2 As String
+        Public RsLine3 As String
         Public ScaleLabel As String
         Public Scheme As Integer
         Public Score As TslsDefinitions.P2ScoreType
