@@ -249,7 +249,7 @@ Partial Public NotInheritable Class BAPlotFrm
 
     End Sub
 
-    Private Sub OnRenderClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnRenderClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_File_New.Click
         ' Pending window messages are processed first, so the form repaints before the wait cursor
         ' and the reset work.
         System.Windows.Forms.Application.DoEvents()

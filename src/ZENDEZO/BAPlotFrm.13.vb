@@ -409,7 +409,7 @@ Partial Public NotInheritable Class BAPlotFrm
 #End Region
 
 #Region "  Code  "
-	Private Sub RunPlotWork(ByVal d As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+	Private Sub RunPlotWork(ByVal d As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker94.DoWork
 		Dim plpIN As PlotPresets.BAPlotInType
 		Dim plpIO As PlotPresets.BAPlotType
 		' Slot 0 of the argument must hold the BAPlotType and slot 1 the BAPlotInType. Any other
@@ -419,7 +419,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		Call PlotLayout.Render(plpIN, plpIO, BackgroundWorker94)
 	End Sub
 
-	Private Sub RunPlotCompleted(ByVal d As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+	Private Sub RunPlotCompleted(ByVal d As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker94.RunWorkerCompleted
 		If e.Cancelled <> True Then
 			If _initialized = True Then
 				If Me.WindowState <> FormWindowState.Minimized Then

@@ -2405,6 +2405,7 @@ Partial Public NotInheritable Class BAPlotFrm
         Me.AxisY1RtLineColorBtn = New RenlevoControls.SplitButton()
         Me.AxisY2LineColorBtn = New RenlevoControls.SplitButton()
         Me.BackgroundWorker94 = New System.ComponentModel.BackgroundWorker()
+        Me.BackgroundWorker94.WorkerSupportsCancellation = True
         Me.BgFillBtn = New RenlevoControls.SplitButton()
         Me.BgLineColorBtn = New RenlevoControls.SplitButton()
         Me.BoxXLineColorBtn = New RenlevoControls.SplitButton()
@@ -8059,6 +8060,9 @@ Partial Public NotInheritable Class BAPlotFrm
         CType(Me.splitContainer1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.splitContainer1.ResumeLayout(False)
         Me.panelFormBack1.ResumeLayout(False)
+        Me.menuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File, Me.MenuItem68})
+        Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_New, Me.Menu_File_Load, Me.Menu_File_Save, Me.Menu_File_OK, Me.Menu_File_Cancel})
+        Me.MenuItem68.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Help_Plot, Me.Menu_Help_CommonComponents})
         Me.ResumeLayout(False)
 
     End Sub

@@ -111,7 +111,7 @@ Namespace ZENDEZO
             ClickButton.PerformClick()
         End Sub
 
-        Private Sub OnOrientationMouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Private Sub OnOrientationMouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ChartControl.MouseUp
 
             UpdateOrientationControls()
 
@@ -128,7 +128,7 @@ Namespace ZENDEZO
             End If
         End Sub
 
-        Private Sub OnRefreshChart(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub OnRefreshChart(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChartCheckBox.CheckedChanged
             If _eventsWired Then
                 Call ChartBuilder.FitChartToContent(Chart.PD, Chart.Legend, Chart.PlotWidth, Chart.PlotHeight, ChartControl, True)
                 ChartHelpers.ApplyChartDock(GetChartCheckBox().Checked, ChartControl, True, 0)

@@ -231,7 +231,7 @@ Partial Public NotInheritable Class BarChart3DFrm
         End If
     End Sub
 
-    Private Sub OnRedrawClicked(ByVal Sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnRedrawClicked(ByVal Sender As Object, ByVal e As System.EventArgs) Handles Menu_File_New.Click
         ' Lets pending window messages run before the wait cursor is shown and the chart is
         ' rebuilt.
         Application.DoEvents()
@@ -255,7 +255,7 @@ Partial Public NotInheritable Class BarChart3DFrm
 
     End Sub
 
-    Private Sub OnOpenDataClicked(ByVal Sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnOpenDataClicked(ByVal Sender As Object, ByVal e As System.EventArgs) Handles Menu_File_Load.Click
         Dim ofdialog As New OpenFileDialog()
         Dim StringInStream As System.IO.StreamReader
         Dim StringInData As String

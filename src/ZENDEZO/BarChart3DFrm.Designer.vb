@@ -3245,17 +3245,9 @@ Partial Class BarChart3DFrm
         Me.MenuStrip1.Items.Add(Me.TSM2_9)
         Me.MenuStrip1.Items.Add(Me.TSM2_10)
         Me.MenuStrip1.Items.Add(Me.TSM2_11)
-        Me.MenuStrip1.Items.Add(Me.Menu_File)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_New)
         Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem1)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_Load)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_Save)
         Me.MenuStrip1.Items.Add(Me._MnuFile_15)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_OK)
         Me.MenuStrip1.Items.Add(Me.Menu_Help)
-        Me.MenuStrip1.Items.Add(Me.Menu_Help_Plot)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_Cancel)
-        Me.MenuStrip1.Items.Add(Me.Menu_Help_CommonComponents)
         Me.MenuStrip1.Items.Add(Me.MenuItem1)
         Me.MenuStrip1.Items.Add(Me.CopyMenuItem)
         Me.MenuStrip1.Items.Add(Me.PasteMenuItem)
@@ -3290,7 +3282,6 @@ Partial Class BarChart3DFrm
         Me.MenuStrip1.Items.Add(Me._menuHelpPlot)
         Me.MenuStrip1.Items.Add(Me._menuFileCancel)
         Me.MenuStrip1.Items.Add(Me.ZoomMenuItem)
-        Me.MenuStrip1.Items.Add(Me.ViewMenuItem)
         '
         'TabControl
         '
@@ -4510,6 +4501,9 @@ Partial Class BarChart3DFrm
         Me.Controls.Add(Me.ResultPanel)
         Me.Controls.Add(Me.DropDownLineShape)
         Me.Name = "BarChart3DFrm"
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File, Me.ViewMenuItem})
+        Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_New, Me.Menu_File_Load, Me.Menu_File_Save, Me.Menu_File_OK, Me.Menu_File_Cancel})
+        Me.ViewMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Help_Plot, Me.Menu_Help_CommonComponents})
         Me.ResumeLayout(False)
     End Sub
 End Class

@@ -280,7 +280,7 @@ Partial Public NotInheritable Class BarChartFrm
 
 #Region "Button Click Subs Setcap GroupBar "
 
-    Private Sub UpdateButton_Click(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub UpdateButton_Click(ByVal d As Object, ByVal e As System.EventArgs) Handles Menu_File_New.Click
 
         ' Pending messages are handled before the wait cursor is set. Cursor.Current only lasts
         ' until messages are processed again.
@@ -304,7 +304,7 @@ Partial Public NotInheritable Class BarChartFrm
 
     End Sub
 
-    Private Sub LoadLineTypes_click(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub LoadLineTypes_click(ByVal d As Object, ByVal e As System.EventArgs) Handles Menu_File_Load.Click
 
         Dim ofd As New OpenFileDialog
         Dim AStreamReader As System.IO.StreamReader

@@ -11,7 +11,7 @@ Namespace ZENDEZO
         ''' Saves the current chart settings to a file the user picks. Nothing is written if the
         ''' dialog is dismissed.
         ''' </summary>
-        Private Sub SaveChartFile(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub SaveChartFile(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_File_Save.Click
             Dim Frm As New SaveFileDialog
 
             With Frm
@@ -61,7 +61,7 @@ Namespace ZENDEZO
             Close()
         End Sub
 
-        Private Sub ShowPlotHint(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub ShowPlotHint(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_Help_Plot.Click
             Dim HelpString As String
 
             ' Plot kinds with no case here open no help topic.
@@ -78,7 +78,7 @@ Namespace ZENDEZO
             End Select
         End Sub
 
-        Private Sub ShowDefaultHint(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub ShowDefaultHint(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_Help_CommonComponents.Click
             Dim HelpString As String = StringTable.ReadString(55222)
             HelpLauncher.OpenHelpTopic(HelpString, 0)
         End Sub

@@ -176,7 +176,7 @@ Partial Public NotInheritable Class BarChartFrm
 		Call PlotRenderer3.LoadExtendedButtons(ThisSplitButton)
 	End Sub
 
-	Private Sub OnMenuValueClicked(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub OnMenuValueClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TMS6_1.Click, TMS6_2.Click, TMS6_3.Click, TMS6_4.Click, TMS6_5.Click, TMS6_6.Click, TMS6_7.Click, TMS6_8.Click, TMS6_9.Click, TMS6_10.Click, TMS6_11.Click
 		' The clicked item's Owner is the context menu, and SourceControl is the control that
 		' opened it. That control must be a NumericUpDown, or DirectCast throws
 		' InvalidCastException.
@@ -188,7 +188,7 @@ Partial Public NotInheritable Class BarChartFrm
 		Numeric.Value = CInt(DirectCast(sender, System.Windows.Forms.ToolStripMenuItem).Text)
 	End Sub
 
-	Private Sub OnMenuValueSelected(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub OnMenuValueSelected(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSM2_1.Click, TSM2_2.Click, TSM2_3.Click, TSM2_4.Click, TSM2_5.Click, TSM2_6.Click, TSM2_7.Click, TSM2_8.Click, TSM2_9.Click, TSM2_10.Click, TSM2_11.Click
 		Dim Menus As System.Windows.Forms.ContextMenuStrip = DirectCast(DirectCast(sender, System.Windows.Forms.ToolStripMenuItem).Owner, System.Windows.Forms.ContextMenuStrip)
 		Dim Numeric As NumericUpDown = DirectCast(Menus.SourceControl, NumericUpDown)
 		Numeric.Value = CInt(DirectCast(sender, System.Windows.Forms.ToolStripMenuItem).Text)

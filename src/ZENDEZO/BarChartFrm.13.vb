@@ -263,7 +263,7 @@ Partial Public NotInheritable Class BarChartFrm
         End With
     End Sub
 
-    Private Sub BuildChartInBackground(ByVal d As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub BuildChartInBackground(ByVal d As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles RenderWorker.DoWork
         ' Renders from clones of both arguments, not from the arguments themselves.
         Dim DTA As BarChartRenderer.BarChartStructure = CType(e.Argument(0), BarChartRenderer.BarChartStructure).Clone()
         Dim DTA2 As LegendDrawing.BoxPlotInStructure = CType(e.Argument(1), LegendDrawing.BoxPlotInStructure).Clone()
@@ -273,7 +273,7 @@ Partial Public NotInheritable Class BarChartFrm
         RenderWorker = Worker
     End Sub
 
-    Private Sub OnChartBuildCompleted(ByVal d As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub OnChartBuildCompleted(ByVal d As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles RenderWorker.RunWorkerCompleted
         ' A cancelled render loads no image and is not counted in _controlCount.
         If Not e.Cancelled Then
             If _isLoaded Then

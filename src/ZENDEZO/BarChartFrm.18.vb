@@ -271,18 +271,18 @@ Partial Public NotInheritable Class BarChartFrm
 	End Function
 
 
-	Private Sub HandleEnableClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub HandleEnableClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveButton.MouseEnter
 		Dim SaveBtn As Button = GetSaveButton()
 		ChartHelpers.ApplyToggleButtonStyle(True, SaveBtn)
 		SetSaveButton2(CType(SaveBtn, ButtonNC))
 	End Sub
-	Private Sub HandleDisableClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub HandleDisableClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveButton.MouseLeave
 		Dim SaveBtn As Button = GetSaveButton()
 		ChartHelpers.ApplyToggleButtonStyle(False, SaveBtn)
 		SetSaveButton2(CType(SaveBtn, ButtonNC))
 	End Sub
 
-	Private Sub HandlePanelMouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+	Private Sub HandlePanelMouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles SaveButton.MouseDown
 		If e.Button = MouseButtons.Left Then
 			Dim IsUnlocked As Boolean = (GlobalSettings.PlotWidth = 0)
 			Dim SaveBtn As Button = GetSaveButton()
@@ -298,7 +298,7 @@ Partial Public NotInheritable Class BarChartFrm
 			SetSaveButton2(CType(SaveBtn, ButtonNC))
 		End If
 	End Sub
-	Private Sub HandleSelectKeyDown(sender As Object, e As KeyEventArgs)
+	Private Sub HandleSelectKeyDown(sender As Object, e As KeyEventArgs) Handles SaveButton.KeyDown
 		If e.KeyData = Keys.Space Or e.KeyData = Keys.Enter Then
 			' Space and Enter reuse the left-click path.
 			HandlePanelMouseDown(sender, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))

@@ -678,7 +678,7 @@ Partial Public NotInheritable Class BarChartFrm
         Return SaveButton
     End Function
     Friend Sub SetSaveButton2(value As RenlevoControls.ButtonNC)
-        SaveButton2 = value
+        SaveButton = value
     End Sub
 
     Friend WithEvents cmdYEndSymbolLine As RenlevoControls.SplitButton
@@ -2257,6 +2257,7 @@ Partial Public NotInheritable Class BarChartFrm
         Me.OrangeSlot2 = New RenlevoControls.ButtonOrange()
         Me.ThirdHeadingLine = New RenlevoControls.HeadingLine()
         Me.RenderWorker = New System.ComponentModel.BackgroundWorker()
+        Me.RenderWorker.WorkerSupportsCancellation = True
         Me.GroupTitleCheckBox = New RenlevoControls.CheckBoxNC()
         Me.ButtonNc6b = New RenlevoControls.ButtonNC()
         Me.ButtonNc4b = New RenlevoControls.ButtonNC()
@@ -3994,42 +3995,11 @@ Partial Public NotInheritable Class BarChartFrm
         Me.MenuStrip1.Items.Add(Me._menuHelp)
         Me.MenuStrip1.Items.Add(Me._menuHelpPlot)
         Me.MenuStrip1.Items.Add(Me._menuFileCancel)
-        Me.MenuStrip1.Items.Add(Me.TMS6_1)
-        Me.MenuStrip1.Items.Add(Me.TMS6_2)
-        Me.MenuStrip1.Items.Add(Me.TMS6_3)
-        Me.MenuStrip1.Items.Add(Me.TMS6_4)
-        Me.MenuStrip1.Items.Add(Me.TMS6_5)
-        Me.MenuStrip1.Items.Add(Me.TMS6_6)
-        Me.MenuStrip1.Items.Add(Me.TMS6_7)
-        Me.MenuStrip1.Items.Add(Me.TMS6_8)
-        Me.MenuStrip1.Items.Add(Me.TMS6_9)
-        Me.MenuStrip1.Items.Add(Me.TMS6_10)
-        Me.MenuStrip1.Items.Add(Me.TMS6_11)
-        Me.MenuStrip1.Items.Add(Me.TSM2_1)
-        Me.MenuStrip1.Items.Add(Me.TSM2_2)
-        Me.MenuStrip1.Items.Add(Me.TSM2_3)
-        Me.MenuStrip1.Items.Add(Me.TSM2_4)
-        Me.MenuStrip1.Items.Add(Me.TSM2_5)
-        Me.MenuStrip1.Items.Add(Me.TSM2_6)
-        Me.MenuStrip1.Items.Add(Me.TSM2_7)
-        Me.MenuStrip1.Items.Add(Me.TSM2_8)
-        Me.MenuStrip1.Items.Add(Me.TSM2_9)
-        Me.MenuStrip1.Items.Add(Me.TSM2_10)
-        Me.MenuStrip1.Items.Add(Me.TSM2_11)
-        Me.MenuStrip1.Items.Add(Me.Menu_File)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_New)
         Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem1)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_Load)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_Save)
         Me.MenuStrip1.Items.Add(Me._MnuFile_15)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_OK)
         Me.MenuStrip1.Items.Add(Me.Menu_Help)
-        Me.MenuStrip1.Items.Add(Me.Menu_Help_Plot)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_Cancel)
-        Me.MenuStrip1.Items.Add(Me.Menu_Help_CommonComponents)
         Me.MenuStrip1.Items.Add(Me._menuFile)
         Me.MenuStrip1.Items.Add(Me._menuFileNew)
-        Me.MenuStrip1.Items.Add(Me.FourthMenuItem)
         Me.MenuStrip1.Items.Add(Me.FifthMenuItem)
         '
         'ShapeContainer
@@ -5557,6 +5527,11 @@ Partial Public NotInheritable Class BarChartFrm
         Me.Controls.Add(Me.cmdExtraSymbolImage)
         Me.Controls.Add(Me.cmdExtraSymbolSize)
         Me.Name = "BarChartFrm"
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File, Me.FourthMenuItem})
+        Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_New, Me.Menu_File_Load, Me.Menu_File_Save, Me.Menu_File_OK, Me.Menu_File_Cancel})
+        Me.FourthMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Help_Plot, Me.Menu_Help_CommonComponents})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TMS6_1, Me.TMS6_2, Me.TMS6_3, Me.TMS6_4, Me.TMS6_5, Me.TMS6_6, Me.TMS6_7, Me.TMS6_8, Me.TMS6_9, Me.TMS6_10, Me.TMS6_11})
+        Me.ContextMenuStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TSM2_1, Me.TSM2_2, Me.TSM2_3, Me.TSM2_4, Me.TSM2_5, Me.TSM2_6, Me.TSM2_7, Me.TSM2_8, Me.TSM2_9, Me.TSM2_10, Me.TSM2_11})
         Me.ResumeLayout(False)
     End Sub
 End Class

@@ -66,7 +66,7 @@ Partial Public NotInheritable Class BoxPlotFrm
         _confirmed = True
         Me.Close()
     End Sub
-    Private Sub ShowPlotTypeHelp(d As Object, e As EventArgs)
+    Private Sub ShowPlotTypeHelp(d As Object, e As EventArgs) Handles ExitMenuItem.Click
         ' Each plot kind opens its own help topic; a kind not listed here opens nothing.
         Select Case _boxPlot.PlotType
             Case PlotKind.Slot6
@@ -85,7 +85,7 @@ Partial Public NotInheritable Class BoxPlotFrm
                 Call HelpLauncher.OpenHelpTopic(StringTable.ReadString(114558), 0)
         End Select
     End Sub
-    Private Sub ShowGeneralHelp(d As Object, e As EventArgs)
+    Private Sub ShowGeneralHelp(d As Object, e As EventArgs) Handles Menu_Help_CommonComponents.Click
         Call HelpLauncher.OpenHelpTopic(StringTable.ReadString(55222), 0)
     End Sub
 #End Region

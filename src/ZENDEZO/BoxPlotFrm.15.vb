@@ -7,7 +7,7 @@ Namespace ZENDEZO
 	Partial Public NotInheritable Class BoxPlotFrm
 		Inherits System.Windows.Forms.Form
 
-		Private Sub OnMenuItemNumberClicked(ByVal sender As System.Object, ByVal e As System.EventArgs)
+		Private Sub OnMenuItemNumberClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TMS6_1.Click, TMS6_2.Click, TMS6_3.Click, TMS6_4.Click, TMS6_5.Click, TMS6_6.Click, TMS6_7.Click, TMS6_8.Click, TMS6_9.Click, TMS6_10.Click, TMS6_11.Click
 			Dim cMenu As System.Windows.Forms.ContextMenuStrip
 			Dim cUpDown As System.Windows.Forms.NumericUpDown
 			' Only valid when the sender is a ToolStripMenuItem whose owner is a ContextMenuStrip
@@ -19,7 +19,7 @@ Namespace ZENDEZO
 			' Maximum.
 			cUpDown.Value = CInt(CType(sender, System.Windows.Forms.ToolStripMenuItem).Text)
 		End Sub
-		Private Sub OnMenuItemNumberSelected(ByVal sender As System.Object, ByVal e As System.EventArgs)
+		Private Sub OnMenuItemNumberSelected(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSM2_1.Click, TSM2_2.Click, TSM2_3.Click, TSM2_4.Click, TSM2_5.Click, TSM2_6.Click, TSM2_7.Click, TSM2_8.Click, TSM2_9.Click, TSM2_10.Click, TSM2_11.Click
 			Dim cMenu As System.Windows.Forms.ContextMenuStrip
 			Dim cUpDown As System.Windows.Forms.NumericUpDown
 			cMenu = CType(CType(sender, System.Windows.Forms.ToolStripMenuItem).Owner, System.Windows.Forms.ContextMenuStrip)

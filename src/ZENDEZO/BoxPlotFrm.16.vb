@@ -84,7 +84,7 @@ Partial Public NotInheritable Class BoxPlotFrm
         End With
     End Sub
 
-    Private Sub OnBoxPlotDoWork(ByVal d As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub OnBoxPlotDoWork(ByVal d As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles RenderWorker.DoWork
         Dim A As Object = e.Argument
         Dim BPS As LegendDrawing.BoxPlotStructure
         Dim BoxPlotDataIn As LegendDrawing.BoxPlotInStructure
@@ -101,7 +101,7 @@ Partial Public NotInheritable Class BoxPlotFrm
         LegendDrawing.RenderBoxPlot(BoxPlotDataIn, BPS, RenderWorker)
     End Sub
 
-	Private Sub OnBoxPlotWorkCompleted(ByVal d As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+	Private Sub OnBoxPlotWorkCompleted(ByVal d As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles RenderWorker.RunWorkerCompleted
 		' The preview loads and the count rises only for runs that were not cancelled. Loading is
 		' also skipped while minimized.
 		If e.Cancelled = False Then

@@ -112,19 +112,19 @@ Partial Public Class BoxPlotFrm
 
     End Function
 
-    Private Sub SelectYes(sender As Object, e As EventArgs)
+    Private Sub SelectYes(sender As Object, e As EventArgs) Handles RunButton.MouseEnter
         Dim enteringFocus As Boolean = True
         Reporting.ChartHelpers.ApplyToggleButtonStyle(enteringFocus, RunButton)
     End Sub
 
-    Private Sub SelectNo(sender As Object, e As EventArgs)
+    Private Sub SelectNo(sender As Object, e As EventArgs) Handles RunButton.MouseLeave
 
         Dim enteringFocus As Boolean = False
         Reporting.ChartHelpers.ApplyToggleButtonStyle(enteringFocus, RunButton)
 
     End Sub
 
-    Private Sub ActivateOption(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ActivateOption(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles RunButton.MouseDown
 
         If e.Button = MouseButtons.Left Then
 
@@ -139,7 +139,7 @@ Partial Public Class BoxPlotFrm
 
     End Sub
 
-    Private Sub OnOptionKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnOptionKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles RunButton.KeyDown
 
         If e.KeyData = Keys.Space Or e.KeyData = Keys.Enter Then
             ' Space and Enter reuse the mouse handler through a simulated left click.

@@ -2840,6 +2840,7 @@ Partial Class BoxPlotFrm
         Me.rectangleShape1 = New Microsoft.VisualBasic.PowerPacks.RectangleShape()
         Me.RefreshButton = New RenlevoControls.ButtonOrange()
         Me.RenderWorker = New System.ComponentModel.BackgroundWorker()
+        Me.RenderWorker.WorkerSupportsCancellation = True
         Me.ResetButton = New RenlevoControls.ButtonOrange()
         Me.ResetMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ResetZoomMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -6129,6 +6130,11 @@ Partial Class BoxPlotFrm
         Me.shapeContainer2.Shapes.Add(Me.RectangleShape)
         Me.shapeContainer2.Shapes.Add(Me.rectangleShape1)
         Me.Name = "BoxPlotFrm"
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File, Me.AboutMenuItem})
+        Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_New, Me.Menu_File_Load, Me.Menu_File_Save, Me.Menu_File_OK, Me.Menu_File_Cancel})
+        Me.AboutMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ExitMenuItem, Me.Menu_Help_CommonComponents})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TMS6_1, Me.TMS6_2, Me.TMS6_3, Me.TMS6_4, Me.TMS6_5, Me.TMS6_6, Me.TMS6_7, Me.TMS6_8, Me.TMS6_9, Me.TMS6_10, Me.TMS6_11})
+        Me.ContextMenuStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TSM2_1, Me.TSM2_2, Me.TSM2_3, Me.TSM2_4, Me.TSM2_5, Me.TSM2_6, Me.TSM2_7, Me.TSM2_8, Me.TSM2_9, Me.TSM2_10, Me.TSM2_11})
         Me.ResumeLayout(False)
     End Sub
 

@@ -189,7 +189,7 @@ Namespace ZENDEZO
                 StartBackgroundRedraw()
             End If
         End Sub
-        Private Sub OnPlotClicked(ByVal d As Object, ByVal e As System.EventArgs)
+        Private Sub OnPlotClicked(ByVal d As Object, ByVal e As System.EventArgs) Handles Menu_File_New.Click
             ' DoEvents handles queued window messages before the wait cursor appears and the reset
             ' starts.
             Application.DoEvents()
@@ -206,7 +206,7 @@ Namespace ZENDEZO
             Cursor.Current = Cursors.Default
             StartBackgroundRedraw()
         End Sub
-        Private Sub OnOpenClicked(ByVal d As Object, ByVal e As System.EventArgs)
+        Private Sub OnOpenClicked(ByVal d As Object, ByVal e As System.EventArgs) Handles Menu_File_Load.Click
             Dim O As New OpenFileDialog
             Dim Str As StreamReader
             Dim Txt As String
@@ -232,7 +232,7 @@ Namespace ZENDEZO
                 End If
             End With
         End Sub
-        Private Sub OnSaveClicked(ByVal d As Object, ByVal e As System.EventArgs)
+        Private Sub OnSaveClicked(ByVal d As Object, ByVal e As System.EventArgs) Handles Menu_File_Save.Click
             Dim O As New System.Windows.Forms.SaveFileDialog()
             Dim Str As StreamWriter
             With O
@@ -263,7 +263,7 @@ Namespace ZENDEZO
             _isInteractive = True
             Me.Close()
         End Sub
-        Private Sub OnFirstHelpClicked(ByVal d As Object, ByVal e As System.EventArgs)
+        Private Sub OnFirstHelpClicked(ByVal d As Object, ByVal e As System.EventArgs) Handles Menu_Help_Plot.Click
             Reporting.HelpLauncher.OpenHelpTopic("&Connected_Line_Fill", 0)
         End Sub
         Private Sub OnSecondHelpClicked(ByVal d As Object, ByVal e As System.EventArgs)

@@ -236,24 +236,24 @@ Partial Public NotInheritable Class CFPlotFrm
             ProcessCmdKey = MyBase.ProcessCmdKey(msg, keyData)
         End If
     End Function
-    Private Sub OnShowClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnShowClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ActionButton2.MouseEnter
         ChartHelpers.ApplyToggleButtonStyle(True, ActionButton2)
     End Sub
-    Private Sub OnHideClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnHideClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ActionButton2.MouseLeave
         ChartHelpers.ApplyToggleButtonStyle(False, ActionButton2)
     End Sub
-    Private Sub OnPanelMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnPanelMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ActionButton2.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Left Then
             ChartHelpers.TogglePanelCollapse(GlobalSettings.PlotWidth = 0, ActionButton2, CurvedPanel1, ContentPanel9, SplitLayout)
         End If
     End Sub
 
-    Private Sub OnEnterKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnEnterKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ActionButton2.KeyDown
         If e.KeyData = Keys.Space Or e.KeyData = Keys.Enter Then
             OnPanelMouseDown(sender, New Windows.Forms.MouseEventArgs(System.Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
         End If
     End Sub
-    Private Sub OnSettingsClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnSettingsClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_Detach.Click
         ' A stored 0 is switched to 1 without showing the form; any other value shows it. The
         ' value is saved either way.
         If GlobalSettings.PlotHeight = 0 Then

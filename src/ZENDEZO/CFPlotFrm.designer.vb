@@ -6574,6 +6574,9 @@ Partial Class CFPlotFrm
         Me.PanelFormBack1.ResumeLayout(False)
         Me.tabPanel13.ResumeLayout(False)
         Me.MainTabs.ResumeLayout(False)
+        Me.menuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File, Me.HelpMenuItem})
+        Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_New, Me.Menu_File_Load, Me.Menu_File_Save, Me.Menu_File_OK, Me.Menu_File_Cancel})
+        Me.HelpMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Help_Plot, Me.Menu_Help_CommonComponents})
         Me.ResumeLayout(False)
 
     End Sub

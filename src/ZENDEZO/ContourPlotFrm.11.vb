@@ -251,7 +251,7 @@ Partial Public NotInheritable Class ContourPlotFrm
     End Sub
 
 
-    Private Sub OnRefreshContour(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub OnRefreshContour(ByVal d As Object, ByVal e As System.EventArgs) Handles Menu_File_New.Click
         ' Pending window messages are processed first so the form repaints before the wait cursor
         ' and the reset.
         System.Windows.Forms.Application.DoEvents()
@@ -367,7 +367,7 @@ Partial Public NotInheritable Class ContourPlotFrm
         Reporting.HelpLauncher.OpenHelpTopic(HelpString, 0)
     End Sub
 
-    Private Sub OnManualClick(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub OnManualClick(ByVal d As Object, ByVal e As System.EventArgs) Handles Menu_Help_CommonComponents.Click
         Dim HelpString As String = Reporting.StringTable.ReadString(55222)
         Reporting.HelpLauncher.OpenHelpTopic(HelpString, 0)
     End Sub

@@ -100,7 +100,7 @@ Partial Public NotInheritable Class ContourPlotFrm
         PlotRenderer3.LoadExtendedButtons(CType(sender, SplitButton))
     End Sub
 
-    Private Sub OnContextMenuValueSelected(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnContextMenuValueSelected(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TMS6_1.Click, TMS6_2.Click, TMS6_3.Click, TMS6_4.Click, TMS6_5.Click, TMS6_6.Click, TMS6_7.Click, TMS6_8.Click, TMS6_9.Click, TMS6_10.Click, TMS6_11.Click
         ' The item's owner is the menu, and SourceControl is the spin box that opened it, so one
         ' menu can serve several spin boxes.
         Dim tmp1 As ContextMenuStrip = CType(CType(sender, ToolStripMenuItem).Owner, ContextMenuStrip)
@@ -109,7 +109,7 @@ Partial Public NotInheritable Class ContourPlotFrm
         ' spin box range.
         UD.Value = CInt(CType(sender, ToolStripMenuItem).Text)
     End Sub
-    Private Sub OnContextMenuItemClicked(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnContextMenuItemClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSM2_1.Click, TSM2_2.Click, TSM2_3.Click, TSM2_4.Click, TSM2_5.Click, TSM2_6.Click, TSM2_7.Click, TSM2_8.Click, TSM2_9.Click, TSM2_10.Click, TSM2_11.Click
         Dim tmp1 As ContextMenuStrip = CType(CType(sender, ToolStripMenuItem).Owner, ContextMenuStrip)
         Dim UD As NumericUpDown = CType(tmp1.SourceControl, NumericUpDown)
         UD.Value = CInt(CType(sender, ToolStripMenuItem).Text)

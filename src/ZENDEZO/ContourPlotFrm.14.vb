@@ -82,7 +82,7 @@ Partial Public NotInheritable Class ContourPlotFrm
 
     End Sub
 
-    Private Sub ComputeContour(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub ComputeContour(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles RenderWorker.DoWork
 
         Dim Params As Object = e.Argument
 
@@ -97,7 +97,7 @@ Partial Public NotInheritable Class ContourPlotFrm
 
     End Sub
 
-    Private Sub OnComputeCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub OnComputeCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles RenderWorker.RunWorkerCompleted
 
         ' A cancelled run shows no image and is not counted, but still resets the level and may
         ' restart below.

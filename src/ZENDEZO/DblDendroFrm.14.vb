@@ -139,7 +139,7 @@ Partial Public NotInheritable Class DblDendroFrm
 		End If
 	End Sub
 	
-	Private Sub GradientRangeChanged(ByVal d As Object, ByVal e As System.EventArgs)
+	Private Sub GradientRangeChanged(ByVal d As Object, ByVal e As System.EventArgs) Handles RadioButton10.CheckedChanged, RadioButton09.CheckedChanged, RadioButton08.CheckedChanged
 		If _isInitialized = False Then Return
 		If CType(d, System.Windows.Forms.RadioButton).Checked = True Then
 			
@@ -235,7 +235,7 @@ Partial Public NotInheritable Class DblDendroFrm
 	Private Sub NoOp2()
 	End Sub
 	
-	Private Sub RecalculateDendrogram(ByVal d As Object, ByVal e As System.EventArgs)
+	Private Sub RecalculateDendrogram(ByVal d As Object, ByVal e As System.EventArgs) Handles Menu_File_New.Click
 		' Pending UI messages are processed before the wait cursor and the reset begin.
 		System.Windows.Forms.Application.DoEvents()
 		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -321,13 +321,13 @@ Partial Public NotInheritable Class DblDendroFrm
 		
 	End Sub
 	
-	Private Sub HelpClick(ByVal d As Object, ByVal e As System.EventArgs)
+	Private Sub HelpClick(ByVal d As Object, ByVal e As System.EventArgs) Handles Menu_Help_Plot.Click
 		Dim topic As String = StringTable.ReadString(152623)
 		HelpLauncher.OpenHelpTopic(topic, 0)
 		
 	End Sub
 	
-	Private Sub HelpLinkClick(ByVal d As Object, ByVal e As System.EventArgs)
+	Private Sub HelpLinkClick(ByVal d As Object, ByVal e As System.EventArgs) Handles Menu_Help_CommonComponents.Click
 		Dim topic As String = StringTable.ReadString(55222)
 		HelpLauncher.OpenHelpTopic(topic, 0)
 		

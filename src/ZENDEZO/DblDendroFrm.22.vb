@@ -132,7 +132,7 @@ Partial Public NotInheritable Class DblDendroFrm
 		End If
 
 	End Sub
-	Private Sub OnBackgroundWork(sender As Object, e As DoWorkEventArgs)
+	Private Sub OnBackgroundWork(sender As Object, e As DoWorkEventArgs) Handles DataWorker.DoWork
 		Dim DendroFirst As DblDendroStructure
 		Dim Inter As DendroInStructure
 
@@ -143,7 +143,7 @@ Partial Public NotInheritable Class DblDendroFrm
 		Call AxisScaling2.DrawHeatmap(Inter, DendroFirst, DataWorker, RowDendro, VariableDendro)
 
 	End Sub
-	Private Sub OnBackgroundWorkCompleted(sender As Object, e As RunWorkerCompletedEventArgs)
+	Private Sub OnBackgroundWorkCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles DataWorker.RunWorkerCompleted
 		If e.Cancelled Then
 		Else
 			If _isInitialized = True Then

@@ -109,19 +109,19 @@ Partial Public Class DblDendroFrm
     Return Handled
   End Function
 
-  Private Sub EnableNcButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub EnableNcButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ActionButton.MouseEnter
     Dim Btn As Button = GetActionButton()
     ChartHelpers.ApplyToggleButtonStyle(True, Btn)
     ActionButton = CType(Btn, ButtonNC)
   End Sub
 
-  Private Sub DisableNcButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub DisableNcButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ActionButton.MouseLeave
     Dim Btn As Button = GetActionButton()
     ChartHelpers.ApplyToggleButtonStyle(False, Btn)
     ActionButton = CType(Btn, ButtonNC)
   End Sub
 
-  Private Sub RefreshLayout_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+  Private Sub RefreshLayout_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ActionButton.MouseDown
     If e.Button = Windows.Forms.MouseButtons.Left Then
       ' Collapse is passed as true whenever PlotWidth is 0.
       Dim Collapse As Boolean = GlobalSettings.PlotWidth = 0
@@ -140,7 +140,7 @@ Partial Public Class DblDendroFrm
     End If
   End Sub
 
-  Private Sub OnUpdateClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub OnUpdateClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Detach.Click
     ' The first click only sets PlotHeight to 1. Later clicks show the meta display form instead.
     ' The information panel and background work follow in both cases.
     If GlobalSettings.PlotHeight = 0 Then
@@ -161,7 +161,7 @@ Partial Public Class DblDendroFrm
 
   End Sub
 
-  Private Sub OnKeyDownActivate(ByVal sender As Object, e As System.Windows.Forms.KeyEventArgs)
+  Private Sub OnKeyDownActivate(ByVal sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles ActionButton.KeyDown
     ' Space or Return acts like a left click on the layout toggle.
     If e.KeyData = Keys.Space Or e.KeyData = Keys.Return Then
       RefreshLayout_MouseDown(sender, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
@@ -189,7 +189,7 @@ Partial Public Class DblDendroFrm
 
 #Region "SpreadSheet"
 
-  Private Sub OnRunClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub OnRunClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonNc14.Click
     ResourceParser.LoadTextEntries()
   End Sub
 

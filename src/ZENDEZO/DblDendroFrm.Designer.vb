@@ -2253,6 +2253,7 @@ Partial Class DblDendroFrm
         Me.CopyButton = New RenlevoControls.ButtonNC()
         Me.CurvedPanel = New RenlevoControls.PanelCurvedNC()
         Me.DataWorker = New System.ComponentModel.BackgroundWorker()
+        Me.DataWorker.WorkerSupportsCancellation = True
         Me.DetailPanel = New RenlevoControls.PanelNC()
         Me.EnableCheck = New RenlevoControls.CheckBoxNC()
         Me.ExitMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -6751,6 +6752,9 @@ Partial Class DblDendroFrm
         Me.SplitContainer1.ResumeLayout(False)
         Me.PanelFormBack1.ResumeLayout(False)
         Me._tabPanel5.ResumeLayout(False)
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File, Me.ExitMenuItem})
+        Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_New, Me.Menu_File_Load, Me.Menu_File_Save, Me.Menu_File_OK, Me.Menu_File_Cancel})
+        Me.ExitMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Help_Plot, Me.Menu_Help_CommonComponents})
         Me.ResumeLayout(False)
 
     End Sub

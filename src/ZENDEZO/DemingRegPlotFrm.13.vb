@@ -6,7 +6,7 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class DemingRegPlotFrm
   Inherits System.Windows.Forms.Form
 
-  Private Sub SaveDataClick(sender As Object, e As System.EventArgs)
+  Private Sub SaveDataClick(sender As Object, e As System.EventArgs) Handles Menu_File_Save.Click
 
     Dim dlg As New SaveFileDialog()
 

@@ -269,7 +269,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 #End Region
 
 #Region " Drop-Down Controls "
-    Private Sub SetValueFromMenuItem(sender As System.Object, e As System.EventArgs)
+    Private Sub SetValueFromMenuItem(sender As System.Object, e As System.EventArgs) Handles TMS6_1.Click, TMS6_2.Click, TMS6_3.Click, TMS6_4.Click, TMS6_5.Click, TMS6_6.Click, TMS6_7.Click, TMS6_8.Click, TMS6_9.Click, TMS6_10.Click, TMS6_11.Click
         Dim d1 As ContextMenuStrip
         Dim updwn As NumericUpDown
         ' The menu item's Owner is taken to be a ContextMenuStrip. SourceControl is the control
@@ -281,7 +281,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
         updwn.Value = CType(CType(sender, ToolStripMenuItem).Text, Integer)
     End Sub
 
-    Private Sub SetValueFromContextItem(sender As System.Object, e As System.EventArgs)
+    Private Sub SetValueFromContextItem(sender As System.Object, e As System.EventArgs) Handles TSM2_1.Click, TSM2_2.Click, TSM2_3.Click, TSM2_4.Click, TSM2_5.Click, TSM2_6.Click, TSM2_7.Click, TSM2_8.Click, TSM2_9.Click, TSM2_10.Click, TSM2_11.Click
         Dim d1 As ContextMenuStrip
         Dim updwn As NumericUpDown
         d1 = CType(sender, ToolStripMenuItem).Owner

@@ -375,7 +375,7 @@ Partial Public Class DemingRegPlotFrm
    End Sub
 
 
-   Private Sub OnPlotDoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+   Private Sub OnPlotDoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
       'Do calculations here calling needed routines
       Dim DRPlotd As PlotTypes.DRPlotType
       Dim DRPlotIn As PlotTypes.DRPlotInType
@@ -392,7 +392,7 @@ Partial Public Class DemingRegPlotFrm
    End Sub
 
 
-   Private Sub OnPlotCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+   Private Sub OnPlotCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
       ' Plot done or can be aborted
       If Not e.Cancelled Then
          'normal completion

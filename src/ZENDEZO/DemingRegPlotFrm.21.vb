@@ -174,7 +174,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
         Return RetVal
     End Function
 
-    Private Sub OnSelectYesClick(sender As Object, e As System.EventArgs)
+    Private Sub OnSelectYesClick(sender As Object, e As System.EventArgs) Handles Button32.MouseEnter
         Dim IsChecked As Boolean = True
         Dim Btn As Button = GetButton32()
         ChartHelpers.ApplyToggleButtonStyle(IsChecked, Btn)
@@ -183,14 +183,14 @@ Partial Public NotInheritable Class DemingRegPlotFrm
         Button43 = CType(Btn, ButtonNC)
     End Sub
 
-    Private Sub OnSelectNoClick(sender As Object, e As System.EventArgs)
+    Private Sub OnSelectNoClick(sender As Object, e As System.EventArgs) Handles Button32.MouseLeave
         Dim IsChecked As Boolean = False
         Dim Btn As Button = GetButton32()
         ChartHelpers.ApplyToggleButtonStyle(IsChecked, Btn)
         Button43 = CType(Btn, ButtonNC)
     End Sub
 
-    Private Sub ApplyLayoutOnMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ApplyLayoutOnMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Button32.MouseDown
         If e.Button = MouseButtons.Left Then
             ' A PlotWidth of 0 is treated as the collapsed state.
             Dim IsCollapsed As Boolean = GlobalSettings.PlotWidth = 0
@@ -209,7 +209,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
     End Sub
 
     'Select button via space or enter keypress
-    Private Sub OnKeyDownActivate(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnKeyDownActivate(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Button32.KeyDown
         If e.KeyData = Keys.Space Or e.KeyData = Keys.Enter Then
             With Me
                 ' Space and Enter take the same path as a left mouse press.

@@ -263,7 +263,7 @@ Partial Public NotInheritable Class DendroFrm
     End Sub
 
 
-    Private Sub SetNumericValueFromMenu(ByVal sender As Object, e As System.EventArgs)
+    Private Sub SetNumericValueFromMenu(ByVal sender As Object, e As System.EventArgs) Handles tmS6_1.Click, tmS6_2.Click, tmS6_3.Click, tmS6_4.Click, tmS6_5.Click, tmS6_6.Click, tmS6_7.Click, tmS6_8.Click, tmS6_9.Click, tmS6_10.Click, tmS6_11.Click
         Dim S1 As String
         Dim Z As ToolStripMenuItem
         Dim ZZ As ContextMenuStrip
@@ -279,7 +279,7 @@ Partial Public NotInheritable Class DendroFrm
         S1 = Z.Text
         NUD.Value = CInt(S1)
     End Sub
-    Private Sub SetNumericValueFromMenuAlt(ByVal sender As Object, e As System.EventArgs)
+    Private Sub SetNumericValueFromMenuAlt(ByVal sender As Object, e As System.EventArgs) Handles tsM2_1.Click, tsM2_2.Click, tsM2_3.Click, tsM2_4.Click, tsM2_5.Click, tsM2_6.Click, tsM2_7.Click, tsM2_8.Click, tsM2_9.Click, tsM2_10.Click, tsM2_11.Click
         Dim S1 As String
         Dim Z As ToolStripMenuItem
         Dim ZZ As ContextMenuStrip

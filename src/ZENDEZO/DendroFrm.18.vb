@@ -60,18 +60,18 @@ Partial Public NotInheritable Class DendroFrm
         Return procd
     End Function
 
-    Private Sub EnableCurrentButton(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub EnableCurrentButton(ByVal d As Object, ByVal e As System.EventArgs) Handles btnMax.MouseEnter
         Reporting.ChartHelpers.ApplyToggleButtonStyle(True, btnMax)
     End Sub
-    Private Sub DisableCurrentButton(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub DisableCurrentButton(ByVal d As Object, ByVal e As System.EventArgs) Handles btnMax.MouseLeave
         Reporting.ChartHelpers.ApplyToggleButtonStyle(False, btnMax)
     End Sub
-    Private Sub HandleMouseDownLayout(ByVal d As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub HandleMouseDownLayout(ByVal d As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnMax.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Reporting.ChartHelpers.TogglePanelCollapse(Reporting.GlobalSettings.PlotWidth = 0, btnMax, GoodPanel, buttonPanel, MaxRestorePanel)
         End If
     End Sub
-    Private Sub ToggleModeAndNotify(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub ToggleModeAndNotify(ByVal d As Object, ByVal e As System.EventArgs) Handles Btn_Detach.Click
         ' A value of 0 turns into 1. Any other value opens MetaDisplayFrm and keeps the value.
         ' Either way it is written out and the plot is redrawn.
         Select Case Reporting.GlobalSettings.PlotHeight
@@ -88,7 +88,7 @@ Partial Public NotInheritable Class DendroFrm
     Private Sub ForwardClickToButton(ByVal d As Object, ByVal e As System.EventArgs)
         SaveButton2.PerformClick()
     End Sub
-    Private Sub HandleKeyActivate(ByVal d As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub HandleKeyActivate(ByVal d As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles btnMax.KeyDown
         If e.KeyData = Keys.Space Or e.KeyData = Keys.Enter Then
             ' Space and Enter reuse the left-button path, so the keyboard toggles the panels
             ' exactly as the mouse does.
@@ -115,10 +115,10 @@ Partial Public NotInheritable Class DendroFrm
         Gcs = _dendro.Dendro.ClusterFill
         isCol = True
     End Sub
-    Private Sub RunDefaultCommand(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub RunDefaultCommand(ByVal d As Object, ByVal e As System.EventArgs) Handles RunButton.Click
         Reporting.ResourceParser.LoadTextEntries()
     End Sub
-    Private Sub SaveCheckboxSetting(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub SaveCheckboxSetting(ByVal d As Object, ByVal e As System.EventArgs) Handles AutoCheckBox.CheckedChanged
         ' Types 0 and 1 store the checkbox into IsPrinting, type 2 into IsSaved, and any other
         ' type stores nothing.
         If DendroInput.SPL.GraphicsInitType = 0 OrElse DendroInput.SPL.GraphicsInitType = 1 Then

@@ -3542,40 +3542,9 @@ Partial Class DendroFrm
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.Add(Me.tmS6_1)
-        Me.MenuStrip1.Items.Add(Me.tmS6_2)
-        Me.MenuStrip1.Items.Add(Me.tmS6_3)
-        Me.MenuStrip1.Items.Add(Me.tmS6_4)
-        Me.MenuStrip1.Items.Add(Me.tmS6_5)
-        Me.MenuStrip1.Items.Add(Me.tmS6_6)
-        Me.MenuStrip1.Items.Add(Me.tmS6_7)
-        Me.MenuStrip1.Items.Add(Me.tmS6_8)
-        Me.MenuStrip1.Items.Add(Me.tmS6_9)
-        Me.MenuStrip1.Items.Add(Me.tmS6_10)
-        Me.MenuStrip1.Items.Add(Me.tmS6_11)
-        Me.MenuStrip1.Items.Add(Me.tsM2_1)
-        Me.MenuStrip1.Items.Add(Me.tsM2_2)
-        Me.MenuStrip1.Items.Add(Me.tsM2_3)
-        Me.MenuStrip1.Items.Add(Me.tsM2_4)
-        Me.MenuStrip1.Items.Add(Me.tsM2_5)
-        Me.MenuStrip1.Items.Add(Me.tsM2_6)
-        Me.MenuStrip1.Items.Add(Me.tsM2_7)
-        Me.MenuStrip1.Items.Add(Me.tsM2_8)
-        Me.MenuStrip1.Items.Add(Me.tsM2_9)
-        Me.MenuStrip1.Items.Add(Me.tsM2_10)
-        Me.MenuStrip1.Items.Add(Me.tsM2_11)
-        Me.MenuStrip1.Items.Add(Me.Menu_File)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_New)
         Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem1)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_Load)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_Save)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_OK)
         Me.MenuStrip1.Items.Add(Me.Menu_Help)
-        Me.MenuStrip1.Items.Add(Me.Menu_Help_Plot)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_Cancel)
-        Me.MenuStrip1.Items.Add(Me.Menu_Help_CommonComponents)
         Me.MenuStrip1.Items.Add(Me.mnuFile_15)
-        Me.MenuStrip1.Items.Add(Me.HelpMenuItem)
         '
         'shapeContainer2
         '
@@ -4932,6 +4901,11 @@ Partial Class DendroFrm
         Me.Controls.Add(Me.Line2T1)
         Me.Controls.Add(Me.Line2T2)
         Me.Name = "DendroFrm"
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File, Me.HelpMenuItem})
+        Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_New, Me.Menu_File_Load, Me.Menu_File_Save, Me.Menu_File_OK, Me.Menu_File_Cancel})
+        Me.HelpMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Help_Plot, Me.Menu_Help_CommonComponents})
+        Me.contextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tmS6_1, Me.tmS6_2, Me.tmS6_3, Me.tmS6_4, Me.tmS6_5, Me.tmS6_6, Me.tmS6_7, Me.tmS6_8, Me.tmS6_9, Me.tmS6_10, Me.tmS6_11})
+        Me.contextMenuStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsM2_1, Me.tsM2_2, Me.tsM2_3, Me.tsM2_4, Me.tsM2_5, Me.tsM2_6, Me.tsM2_7, Me.tsM2_8, Me.tsM2_9, Me.tsM2_10, Me.tsM2_11})
         Me.ResumeLayout(False)
     End Sub
 End Class

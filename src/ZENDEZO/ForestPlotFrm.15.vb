@@ -268,7 +268,7 @@ Partial Public NotInheritable Class ForestPlotFrm
         StartRedraw()
     End Sub
 
-    Private Sub OpenDataFile_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenDataFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuFileLoad.Click
         Dim openFileDialog1 As New OpenFileDialog()
 
         With openFileDialog1
@@ -296,7 +296,7 @@ Partial Public NotInheritable Class ForestPlotFrm
         End With
     End Sub
 
-    Private Sub SaveDataFile_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SaveDataFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuFileSave.Click
         Dim SaveFileDialog1 As New SaveFileDialog
         With SaveFileDialog1
             .Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"
@@ -330,12 +330,12 @@ Partial Public NotInheritable Class ForestPlotFrm
         Me.Close()
     End Sub
 
-    Private Sub OpenHelpTopic_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenHelpTopic_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuHelpPlot.Click
         Dim topic As String = StringTable.ReadString(182224)
         HelpLauncher.OpenHelpTopic(topic, 0)
     End Sub
 
-    Private Sub OpenHelpIndex_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenHelpIndex_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _menuHelpCommonComponents.Click
         Dim topic As String = StringTable.ReadString(55222)
         HelpLauncher.OpenHelpTopic(topic, 0)
     End Sub

@@ -22,7 +22,7 @@ Partial Public NotInheritable Class ForestPlotFrm
     ''' SourceControl is the control that opened the menu, so one menu can serve several spin boxes;
     ''' the item text must parse as an integer within that control's range.
     ''' </summary>
-    Private Sub OnFontSizeMenuItemClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnFontSizeMenuItemClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _tmsMenu1.Click, _tmsMenu2.Click, _tmsMenu3.Click, _tmsMenu4.Click, _tmsMenu5.Click, _tmsMenu6.Click, _tmsMenu7.Click, _tmsMenu8.Click, _tmsMenu9.Click, _tmsMenu10.Click, _tmsMenu11.Click
         Dim iCD As ContextMenuStrip
         iCD = CType(CType(sender, ToolStripMenuItem).Owner, ContextMenuStrip)
         Dim iT As NumericUpDown = CType(iCD.SourceControl, NumericUpDown)
@@ -30,7 +30,7 @@ Partial Public NotInheritable Class ForestPlotFrm
         iT.Value = CInt(CType(sender, ToolStripMenuItem).Text)  'Set NumericUpDown value
     End Sub
 
-    Private Sub OnSizeMenuItemClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnSizeMenuItemClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _tsmMenu1.Click, _tsmMenu2.Click, _tsmMenu3.Click, _tsmMenu4.Click, _tsmMenu5.Click, _tsmMenu6.Click, _tsmMenu7.Click, _tsmMenu8.Click, _tsmMenu9.Click, _tsmMenu10.Click, _tsmMenu11.Click
         Dim iCD As ContextMenuStrip
         iCD = CType(CType(sender, ToolStripMenuItem).Owner, ContextMenuStrip)
         Dim iT As NumericUpDown = CType(iCD.SourceControl, NumericUpDown)
@@ -325,7 +325,7 @@ Partial Public NotInheritable Class ForestPlotFrm
 
     End Sub
 
-    Private Sub OnPlotWorkerDoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub OnPlotWorkerDoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker01.DoWork
 
         ' e.Argument must be a two-element array: the plot structure first, then the input
         ' structure; another shape fails these casts.
@@ -341,7 +341,7 @@ Partial Public NotInheritable Class ForestPlotFrm
     ''' A cancelled run loads no image and does not advance _groupIndex, but _markerCount is still
     ''' reset and the _lineCount check below still runs.
     ''' </summary>
-    Private Sub OnPlotWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub OnPlotWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker01.RunWorkerCompleted
         If e.Cancelled Then
         Else
             If _isInitialized2 Then

@@ -302,6 +302,7 @@ Partial Public NotInheritable Class ForestPlotFrm
             AddHandler SB.ButtonClicked, AddressOf SplitButtonIndexChanged
             AddHandler SB.CustomButtonClicked, AddressOf SplitButtonNameChanged
             AddHandler SB.GetWindowReady, AddressOf SplitButtonClick
+            AddHandler SB.GetWindowReady, AddressOf SplitButtonInit
         End If
         PlotRenderer3.RenderColorButton(0, SB, w)
     End Sub

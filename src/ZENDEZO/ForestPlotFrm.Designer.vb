@@ -1044,6 +1044,7 @@ Partial Public NotInheritable Class ForestPlotFrm
         Me.AxisLabelPanel = New RenlevoControls.PanelLabelTop()
         Me.AxisPanel2 = New RenlevoControls.PanelNC()
         Me.BackgroundWorker01 = New System.ComponentModel.BackgroundWorker()
+        Me.BackgroundWorker01.WorkerSupportsCancellation = True
         Me.BorderCheckBox = New RenlevoControls.CheckBoxNC()
         Me.BottomHeadingUnderline = New RenlevoControls.HeadingUnderline()
         Me.btnAddLine = New RenlevoControls.ButtonNC()
@@ -3800,6 +3801,11 @@ Partial Public NotInheritable Class ForestPlotFrm
         Me.ShapeContainer2.Shapes.Add(Me.ForestRectangleShape)
         Me.ShapeContainer2.Shapes.Add(Me.rectangleShape1)
         Me.Name = "ForestPlotFrm"
+        Me.menuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.menuFile, Me.HelpMenuItem})
+        Me.menuFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.menuFileNew, Me.menuFileLoad, Me.menuFileSave, Me.menuFileOk, Me.menuFileCancel})
+        Me.HelpMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.menuHelpPlot, Me._menuHelpCommonComponents})
+        Me._contextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me._tmsMenu1, Me._tmsMenu2, Me._tmsMenu3, Me._tmsMenu4, Me._tmsMenu5, Me._tmsMenu6, Me._tmsMenu7, Me._tmsMenu8, Me._tmsMenu9, Me._tmsMenu10, Me._tmsMenu11})
+        Me._contextMenuStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me._tsmMenu1, Me._tsmMenu2, Me._tsmMenu3, Me._tsmMenu4, Me._tsmMenu5, Me._tsmMenu6, Me._tsmMenu7, Me._tsmMenu8, Me._tsmMenu9, Me._tsmMenu10, Me._tsmMenu11})
         Me.ResumeLayout(False)
     End Sub
 

@@ -219,11 +219,11 @@ Partial Public NotInheritable Class HistogramFrm
         Close()
     End Sub
 
-    Private Sub HelpTopicClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HelpTopicClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuHelpPlot.Click
         Reporting.HelpLauncher.OpenHelpTopic(Reporting.StringTable.ReadString(206861), 0)
     End Sub
 
-    Private Sub HelpButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HelpButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuHelpCommonComponents.Click
         Reporting.HelpLauncher.OpenHelpTopic(Reporting.StringTable.ReadString(55222), 0)
     End Sub
 

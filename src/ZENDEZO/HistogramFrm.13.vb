@@ -42,7 +42,7 @@ Partial Class HistogramFrm
         Reporting.PlotRenderer3.PopulateSplitButtonImages(B)
     End Sub
 
-    Private Sub SetUpDownFromMenuItem(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SetUpDownFromMenuItem(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TmsItem1.Click, TmsItem2.Click, TmsItem3.Click, TmsItem4.Click, TmsItem5.Click, TmsItem6.Click, TmsItem7.Click, TmsItem8.Click, TmsItem9.Click, TmsItem10.Click, TmsItem11.Click
         Dim smalls As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
 
         Dim MyMenu As ContextMenuStrip = CType(smalls.Owner, ContextMenuStrip)
@@ -55,7 +55,7 @@ Partial Class HistogramFrm
 
     End Sub
 
-    Private Sub SetUpDownFromMenuItemAlt(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SetUpDownFromMenuItemAlt(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TsmItem1.Click, TsmItem2.Click, TsmItem3.Click, TsmItem4.Click, TsmItem5.Click, TsmItem6.Click, TsmItem7.Click, TsmItem8.Click, TsmItem9.Click, TsmItem10.Click, TsmItem11.Click
         Dim smalls As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
 
         Dim MyMenu As ContextMenuStrip = CType(smalls.Owner, ContextMenuStrip)
@@ -409,7 +409,7 @@ Partial Class HistogramFrm
 
     End Sub
 
-    Private Sub RunBackgroundRender(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub RunBackgroundRender(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles HistogramWorker.DoWork
 
         Dim s As Object = e.Argument
 
@@ -426,7 +426,7 @@ Partial Class HistogramFrm
 
     End Sub
 
-    Private Sub OnRenderCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub OnRenderCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles HistogramWorker.RunWorkerCompleted
 
         ' A cancelled run neither loads the picture nor advances _intSetting22.
         If e.Cancelled Then

@@ -58,13 +58,13 @@ Partial Public NotInheritable Class HistogramFrm
         Return handled
     End Function
 
-    Private Sub EnableSelectedButton(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub EnableSelectedButton(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrimaryButton.MouseEnter
         Dim button As Button = GetPrimaryButton()
         ChartHelpers.ApplyToggleButtonStyle(True, button)
         SetPrimaryButton(DirectCast(button, ButtonNC))
     End Sub
 
-    Private Sub DisableSelectedButton(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DisableSelectedButton(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrimaryButton.MouseLeave
         Dim button As Button = GetPrimaryButton()
         ChartHelpers.ApplyToggleButtonStyle(False, button)
         SetPrimaryButton(DirectCast(button, ButtonNC))

@@ -2145,6 +2145,7 @@ Partial Class HistogramFrm
         Me.SpinBoxControl66 = New RenlevoControls.SpinBoxNC()
         Me.SpinBoxControl56 = New RenlevoControls.SpinBoxNC()
         Me.HistogramWorker = New System.ComponentModel.BackgroundWorker()
+        Me.HistogramWorker.WorkerSupportsCancellation = True
         Me.ChartPictureBox = New System.Windows.Forms.PictureBox()
         Me.Button9 = New RenlevoControls.ButtonNC()
         Me.Button7 = New RenlevoControls.ButtonNC()
@@ -4074,41 +4075,17 @@ Partial Class HistogramFrm
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.Add(Me.Menu_Help_CommonComponents)
-        Me.MenuStrip1.Items.Add(Me.TmsItem1)
-        Me.MenuStrip1.Items.Add(Me.TmsItem2)
-        Me.MenuStrip1.Items.Add(Me.TmsItem3)
-        Me.MenuStrip1.Items.Add(Me.TmsItem4)
-        Me.MenuStrip1.Items.Add(Me.TmsItem5)
-        Me.MenuStrip1.Items.Add(Me.TmsItem6)
-        Me.MenuStrip1.Items.Add(Me.TmsItem7)
-        Me.MenuStrip1.Items.Add(Me.TmsItem8)
-        Me.MenuStrip1.Items.Add(Me.TmsItem9)
-        Me.MenuStrip1.Items.Add(Me.TmsItem10)
-        Me.MenuStrip1.Items.Add(Me.TmsItem11)
-        Me.MenuStrip1.Items.Add(Me.TsmItem1)
-        Me.MenuStrip1.Items.Add(Me.TsmItem2)
-        Me.MenuStrip1.Items.Add(Me.TsmItem3)
-        Me.MenuStrip1.Items.Add(Me.TsmItem4)
-        Me.MenuStrip1.Items.Add(Me.TsmItem5)
-        Me.MenuStrip1.Items.Add(Me.TsmItem6)
-        Me.MenuStrip1.Items.Add(Me.TsmItem7)
-        Me.MenuStrip1.Items.Add(Me.TsmItem8)
-        Me.MenuStrip1.Items.Add(Me.TsmItem9)
-        Me.MenuStrip1.Items.Add(Me.TsmItem10)
-        Me.MenuStrip1.Items.Add(Me.TsmItem11)
-        Me.MenuStrip1.Items.Add(Me.MenuFile)
-        Me.MenuStrip1.Items.Add(Me.MenuFileNew)
-        Me.MenuStrip1.Items.Add(Me.ToolStripSeparator1)
-        Me.MenuStrip1.Items.Add(Me.MenuFileLoad)
-        Me.MenuStrip1.Items.Add(Me.MenuFileSave)
-        Me.MenuStrip1.Items.Add(Me.MenuFileSeparator15)
-        Me.MenuStrip1.Items.Add(Me.MenuFileOK)
-        Me.MenuStrip1.Items.Add(Me.MenuFileCancel)
-        Me.MenuStrip1.Items.Add(Me.MenuHelp)
-        Me.MenuStrip1.Items.Add(Me.MenuHelpPlot)
-        Me.MenuStrip1.Items.Add(Me.MenuHelpCommonComponents)
-        Me.MenuStrip1.Items.Add(Me.MenuItemSeven)
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuFile, Me.MenuItemSeven})
+        Me.MenuFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuFileNew, Me.ToolStripSeparator1, Me.MenuFileLoad, Me.MenuFileSave, Me.MenuFileSeparator15, Me.MenuFileOK, Me.MenuFileCancel})
+        Me.MenuItemSeven.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuHelpPlot, Me.MenuHelpCommonComponents})
+        '
+        'ContextMenuStrip1
+        '
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TmsItem1, Me.TmsItem2, Me.TmsItem3, Me.TmsItem4, Me.TmsItem5, Me.TmsItem6, Me.TmsItem7, Me.TmsItem8, Me.TmsItem9, Me.TmsItem10, Me.TmsItem11})
+        '
+        'ContextMenuStrip2
+        '
+        Me.ContextMenuStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TsmItem1, Me.TsmItem2, Me.TsmItem3, Me.TsmItem4, Me.TsmItem5, Me.TsmItem6, Me.TsmItem7, Me.TsmItem8, Me.TsmItem9, Me.TsmItem10, Me.TsmItem11})
         '
         'ShapeContainer2
         '

@@ -5,7 +5,7 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class KMPlotFrm
   Inherits System.Windows.Forms.Form
 
-  Private Sub ExportToFile(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub ExportToFile(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_File_Save.Click
     Dim SaveDialog1 As New System.Windows.Forms.SaveFileDialog
     Dim sw As IO.StreamWriter
     With SaveDialog1
@@ -56,7 +56,7 @@ Partial Public NotInheritable Class KMPlotFrm
 
   End Sub
 
-  Private Sub OnOkClick2(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub OnOkClick2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_OK.Click, Menu_File_OK.Click
     ' OK clears this flag and Cancel sets it, so the caller can tell whether PlotInput.InString
     ' holds new settings.
     _isLoaded2 = False
@@ -70,11 +70,11 @@ Partial Public NotInheritable Class KMPlotFrm
     Me.Close()
   End Sub
 
-  Private Sub OnHelpTopicClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub OnHelpTopicClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutMenuItem.Click
     HelpLauncher.OpenHelpTopic(_textH, 0)
   End Sub
 
-  Private Sub OnHelpIndexClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub OnHelpIndexClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_Help_CommonComponents.Click
     HelpLauncher.OpenHelpTopic(StringTable.ReadString(55222), 0)
   End Sub
 

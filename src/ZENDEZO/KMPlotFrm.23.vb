@@ -364,7 +364,7 @@ Partial Public NotInheritable Class KMPlotFrm
         Return ReturnVar
     End Function
 
-    Private Sub OnSelectAllClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnSelectAllClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyButton.MouseEnter
         Dim ApplyBut As System.Windows.Forms.Button = GetApplyButton()
         ' The Apply button is restyled and then stored back through its setter, which requires a
         ' ButtonNC.
@@ -372,13 +372,13 @@ Partial Public NotInheritable Class KMPlotFrm
         ApplyButton = CType(ApplyBut, RenlevoControls.ButtonNC)
     End Sub
 
-    Private Sub OnDeselectAllClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnDeselectAllClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyButton.MouseLeave
         Dim ApplyBut As System.Windows.Forms.Button = GetApplyButton()
         Reporting.ChartHelpers.ApplyToggleButtonStyle(False, ApplyBut)
         ApplyButton = CType(ApplyBut, RenlevoControls.ButtonNC)
     End Sub
 
-    Private Sub OnButtonNcMouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnButtonNcMouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ApplyButton.MouseDown
 
         If e.Button = MouseButtons.Left Then
 
@@ -399,7 +399,7 @@ Partial Public NotInheritable Class KMPlotFrm
         End If
     End Sub
 
-    Private Sub OnButtonKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnButtonKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ApplyButton.KeyDown
         ' Space and Return act like a left click, so the toggle also works from the keyboard.
         If e.KeyData = Keys.Space Or e.KeyData = Keys.Return Then
             OnButtonNcMouseDown(sender, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))

@@ -5643,6 +5643,9 @@ Partial Public NotInheritable Class KMPlotFrm
         Me.shapeContainer2.Shapes.Add(Me.rectangleShape1)
         Me.shapeContainer2.Shapes.Add(Me.RectangleShapeSlot34)
         Me.Name = "KMPlotFrm"
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File, Me.HelpMenuItem})
+        Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_New, Me.Menu_File_Load, Me.Menu_File_Save, Me.Menu_File_OK, Me.Menu_File_Cancel})
+        Me.HelpMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AboutMenuItem, Me.Menu_Help_CommonComponents})
         Me.ResumeLayout(False)
     End Sub
 

@@ -130,7 +130,7 @@ Partial Public NotInheritable Class MetaDisplay3DFrm
         End If
     End Sub
 
-    Private Sub ApplyIncrements(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ApplyIncrements(ByVal sender As Object, ByVal e As System.EventArgs) Handles RefreshTimer.Tick
 
         ' Each checked axis steps its angle by the paired scroll bar's value. For example, Minimum
         ' 30 and ScrollBarSpeed 5 give 35 when ComboBoxTheme is at index 0, and 25 otherwise.
@@ -182,7 +182,7 @@ Partial Public NotInheritable Class MetaDisplay3DFrm
 
     End Sub
 
-    Private Sub OnChartMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnChartMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ChartView.MouseUp
 
         Dim orient As Nevron.GraphicsCore.NProjection
         ' Only the first chart's projection is read. Rotation, Elevation and ViewerRotation map to
@@ -200,7 +200,7 @@ Partial Public NotInheritable Class MetaDisplay3DFrm
         RefreshChart(True)
     End Sub
 
-    Private Sub OnChartMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnChartMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ChartView.MouseDown
 
 
         If e.Button = System.Windows.Forms.MouseButtons.Left Then

@@ -50,7 +50,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
       Me.Close()
    End Sub
 
-   Private Sub ShowTopicHelp(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub ShowTopicHelp(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_Help_Plot.Click
       Select Case MosaicPlot.PlotType
          Case BarChartRenderer.PlotKind.First
             HelpLauncher.OpenHelpTopic(StringTable.ReadString(78473), 0)

@@ -233,7 +233,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
 
 #Region "Print Button"
 
-    Private Sub OnStartClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnStartClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Detach.Click
         ' The first press only raises PlotHeight from 0 to 1. Later presses show the meta display
         ' form instead.
         Select Case GlobalSettings.PlotHeight

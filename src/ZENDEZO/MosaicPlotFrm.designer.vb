@@ -3920,17 +3920,9 @@ Partial Class MosaicPlotFrm
         Me.MenuStrip1.Items.Add(Me.TSM2_9)
         Me.MenuStrip1.Items.Add(Me.TSM2_10)
         Me.MenuStrip1.Items.Add(Me.TSM2_11)
-        Me.MenuStrip1.Items.Add(Me.Menu_File)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_New)
         Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem1)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_Load)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_Save)
         Me.MenuStrip1.Items.Add(Me._MnuFile_15)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_OK)
         Me.MenuStrip1.Items.Add(Me.Menu_Help)
-        Me.MenuStrip1.Items.Add(Me.Menu_Help_Plot)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_Cancel)
-        Me.MenuStrip1.Items.Add(Me.Menu_Help_CommonComponents)
         Me.MenuStrip1.Items.Add(Me._menuFile)
         Me.MenuStrip1.Items.Add(Me.tms61)
         Me.MenuStrip1.Items.Add(Me.tms62)
@@ -3946,7 +3938,6 @@ Partial Class MosaicPlotFrm
         Me.MenuStrip1.Items.Add(Me.tsm21)
         Me.MenuStrip1.Items.Add(Me.tsm22)
         Me.MenuStrip1.Items.Add(Me.ResetMenuItem)
-        Me.MenuStrip1.Items.Add(Me.HelpMenuItem)
         '
         'ShapeContainer2
         '
@@ -5439,6 +5430,9 @@ Partial Class MosaicPlotFrm
         Me.Controls.Add(Me.LeftLine)
         Me.Controls.Add(Me.CheckBox)
         Me.Name = "MosaicPlotFrm"
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File, Me.HelpMenuItem})
+        Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_New, Me.Menu_File_Load, Me.Menu_File_Save, Me.Menu_File_OK, Me.Menu_File_Cancel})
+        Me.HelpMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Help_Plot, Me.Menu_Help_CommonComponents})
         Me.ResumeLayout(False)
     End Sub
 End Class

@@ -139,7 +139,7 @@ Partial Public Class OddsRatioFrm
 
 #Region " Option "
 
-    Private Sub SolveTargetChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub SolveTargetChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles RadioButtonNC17.CheckedChanged, RadioButtonNC16.CheckedChanged, RadioButtonNC18.CheckedChanged
 
         ' Don't duplicate effort...
         If _isUpdating Then Return
@@ -180,13 +180,13 @@ Partial Public Class OddsRatioFrm
 
     End Sub
 
-    Private Sub OnInputChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OnInputChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TextBoxNC15.TextChanged, TextBoxNC14.TextChanged
 
         If Not _isUpdating Then Call CalculateValues()
 
     End Sub
 
-    Private Sub OnDefaultsRequested(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OnDefaultsRequested(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CalculateButton.Click
 
         ' Only the solve panel's two input boxes are refilled, chosen by the current mode.
         LoadDefaults(True)
@@ -369,7 +369,7 @@ Partial Public Class OddsRatioFrm
 
     End Sub
 
-    Private Sub PresetChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub PresetChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SecondRadioButton.CheckedChanged, ThirdRadioButton.CheckedChanged, EighthRadioButton.CheckedChanged, SixthRadioButton.CheckedChanged, FourthRadioButton.CheckedChanged, FirstRadioButton.CheckedChanged, NinthRadioButton.CheckedChanged, SeventhRadioButton.CheckedChanged, FifthRadioButton.CheckedChanged
 
         ' Don't duplicate effort...
         If _isUpdating Then Return
@@ -434,13 +434,13 @@ Partial Public Class OddsRatioFrm
 
     End Sub
 
-    Private Sub OnPresetRecalculate(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OnPresetRecalculate(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles FirstTextBox.TextChanged, SecondTextBox.TextChanged
 
         If Not _isUpdating Then Call RecalculateStatistics()
 
     End Sub
 
-    Private Sub OnPresetDefaultsRequested(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OnPresetDefaultsRequested(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ResetButton.Click
 
         LoadDefaults(False)
 

@@ -284,7 +284,7 @@ Partial Public Class ParetoFrm
     ''' The sender's Owner must be a ContextMenuStrip whose SourceControl is a NumericUpDown.
     ''' Otherwise the conversions fail at run time with InvalidCastException.
     ''' </summary>
-    Private Sub SetSpinValueFromMenu(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SetSpinValueFromMenu(ByVal sender As Object, ByVal e As System.EventArgs) Handles TMS6_1.Click, TMS6_2.Click, TMS6_3.Click, TMS6_4.Click, TMS6_5.Click, TMS6_6.Click, TMS6_7.Click, TMS6_8.Click, TMS6_9.Click, TMS6_10.Click, TMS6_11.Click
         Dim ContextMenu As ContextMenuStrip
         Dim Num As NumericUpDown
 
@@ -300,7 +300,7 @@ Partial Public Class ParetoFrm
     ''' Same contract as SetSpinValueFromMenu: the Owner must be a ContextMenuStrip over a
     ''' NumericUpDown, and the item text must convert to an integer within the control's range.
     ''' </summary>
-    Private Sub SetSpinValueFromMenuItem(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SetSpinValueFromMenuItem(ByVal sender As Object, ByVal e As System.EventArgs) Handles TSM2_1.Click, TSM2_2.Click, TSM2_3.Click, TSM2_4.Click, TSM2_5.Click, TSM2_6.Click, TSM2_7.Click, TSM2_8.Click, TSM2_9.Click, TSM2_10.Click, TSM2_11.Click
         Dim ContextMenu As ContextMenuStrip
         Dim Num As NumericUpDown
 

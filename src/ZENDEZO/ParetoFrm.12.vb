@@ -309,7 +309,7 @@ Partial Public NotInheritable Class ParetoFrm
 #End Region
 
 #Region "Background Worker"
-    Private Sub RenderChartWork(ByVal sender As Object, ByVal e As ComponentModel.DoWorkEventArgs)
+    Private Sub RenderChartWork(ByVal sender As Object, ByVal e As ComponentModel.DoWorkEventArgs) Handles BackgroundWorker.DoWork
         Dim temp1 As BarChartRenderer.BarChartStructure, PlotData2 As LegendDrawing.BoxPlotInStructure
         Dim Worker As ComponentModel.BackgroundWorker
 
@@ -322,7 +322,7 @@ Partial Public NotInheritable Class ParetoFrm
         BackgroundWorker = Worker
     End Sub
 
-    Private Sub OnRenderCompleted(ByVal sender As Object, ByVal e As ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub OnRenderCompleted(ByVal sender As Object, ByVal e As ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker.RunWorkerCompleted
         Dim PreviewBox As PictureBox
 
         ''This finishes the process when not canceled

@@ -164,19 +164,19 @@ Partial Public NotInheritable Class ParetoFrm
 
     End Function
 
-    Private Sub OnEnableOptionClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnEnableOptionClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpButton.MouseEnter
         Dim button As Button = GetHelpButton()
         ChartHelpers.ApplyToggleButtonStyle(True, button)
         SetInputButton(CType(button, ButtonNC))
     End Sub
 
-    Private Sub OnDisableOptionClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnDisableOptionClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpButton.MouseLeave
         Dim button As Button = GetHelpButton()
         ChartHelpers.ApplyToggleButtonStyle(False, button)
         SetInputButton(CType(button, ButtonNC))
     End Sub
 
-    Private Sub OnPanelMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnPanelMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles HelpButton.MouseDown
 
         If e.Button <> MouseButtons.Left Then    'Returns which button was clicked
             Exit Sub
@@ -196,7 +196,7 @@ Partial Public NotInheritable Class ParetoFrm
 
     End Sub
 
-    Private Sub OnKeyDownSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnKeyDownSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles HelpButton.KeyDown
         ' Plain Space or Enter only; with a modifier KeyData differs and nothing happens.
         If e.KeyData = Keys.Space Or e.KeyData = Keys.Enter Then
             Me.OnPanelMouseDown(sender, New System.Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
@@ -204,7 +204,7 @@ Partial Public NotInheritable Class ParetoFrm
 
     End Sub
 
-    Private Sub OnFinishClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnFinishClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_Detach.Click
 
         ' A zero PlotHeight becomes 1; otherwise the value is kept and the meta display form is
         ' shown instead.

@@ -193,7 +193,7 @@ Partial Public NotInheritable Class ParetoFrm
         StartBackgroundRedraw()
     End Sub
 
-    Private Sub OnOpenClick(d As Object, e As System.EventArgs)
+    Private Sub OnOpenClick(d As Object, e As System.EventArgs) Handles Menu_File_Load.Click
         Dim dlg As New Windows.Forms.OpenFileDialog
 
         With dlg
@@ -257,7 +257,7 @@ Partial Public NotInheritable Class ParetoFrm
         HelpLauncher.OpenHelpTopic(DefaultTopic, 0)
     End Sub
 
-    Private Sub OnHelpLinkClick(d As Object, e As System.EventArgs)
+    Private Sub OnHelpLinkClick(d As Object, e As System.EventArgs) Handles Menu_Help_CommonComponents.Click
         Dim DefaultTopic As String = StringTable.ReadString(55222)
         HelpLauncher.OpenHelpTopic(DefaultTopic, 0)
     End Sub

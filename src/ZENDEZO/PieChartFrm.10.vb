@@ -6,7 +6,7 @@ Partial Public NotInheritable Class PieChartFrm
 	Inherits System.Windows.Forms.Form
 
 #Region "FROM AND TO STRING"
-	Private Sub SaveChartToFile(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub SaveChartToFile(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_File_Save.Click
 		Dim PieStream As IO.StreamWriter
 		Dim PieDlg As New SaveFileDialog
 		With PieDlg
@@ -28,7 +28,7 @@ Partial Public NotInheritable Class PieChartFrm
 		End With
 	End Sub
 
-	Private Sub ApplyClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub ApplyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_OK.Click, Menu_File_OK.Click
 		_isDirty = False
 		' Only Apply copies the edited settings back into ChartInput, while Cancel closes without
 		' touching it.
@@ -44,7 +44,7 @@ Partial Public NotInheritable Class PieChartFrm
 		Dim Topic As String = StringTable.ReadString(314538)
 		Call HelpLauncher.OpenHelpTopic(Topic, 0)
 	End Sub
-	Private Sub OpenTutorialClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub OpenTutorialClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_Help_CommonComponents.Click
 		Dim Topic As String = StringTable.ReadString(55222)
 		Call HelpLauncher.OpenHelpTopic(Topic, 0)
 	End Sub

@@ -77,7 +77,7 @@ Partial Public NotInheritable Class PieChartFrm
     ''' The chart and input are cloned so the render works on a snapshot. The form can go on editing
     ''' _pieChart while the worker runs.
     ''' </summary>
-    Private Sub Worker_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub Worker_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorkerFirst.DoWork
         Dim args As Object = e.Argument
         Dim Pie_In As Reporting.LegendStructures.PieChartInType
         Dim Pie As Reporting.LegendStructures.PieChartType
@@ -86,7 +86,7 @@ Partial Public NotInheritable Class PieChartFrm
         Reporting.PieChartDrawing.RenderPieChart(Pie_In, Pie, Me.BackgroundWorkerFirst)
     End Sub
 
-    Private Sub Worker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub Worker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorkerFirst.RunWorkerCompleted
 
         If e.Cancelled = True Then
             'Do nothing...

@@ -71,15 +71,15 @@ Partial Public NotInheritable Class PieChartFrm
         Return Handled
     End Function
 
-    Private Sub OnEnableButtonClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OnEnableButtonClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ButtonSecond.MouseEnter
         Call ChartHelpers.ApplyToggleButtonStyle(True, ButtonSecond)
     End Sub
 
-    Private Sub OnDisableButtonClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OnDisableButtonClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ButtonSecond.MouseLeave
         Call ChartHelpers.ApplyToggleButtonStyle(False, ButtonSecond)
     End Sub
 
-    Private Sub OnLayoutMouseDown(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnLayoutMouseDown(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles ButtonSecond.MouseDown
         If eventArgs.Button <> System.Windows.Forms.MouseButtons.Left Then Exit Sub
 
         Call ChartHelpers.TogglePanelCollapse(GlobalSettings.PlotWidth = 0, ButtonSecond, PanelCurvedFirst, PanelNinth, SplitContainerFirst)
@@ -105,7 +105,7 @@ Partial Public NotInheritable Class PieChartFrm
         ButtonThird.PerformClick()
     End Sub
 
-    Private Sub OnKeyDownActivate(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnKeyDownActivate(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles ButtonSecond.KeyDown
         If eventArgs.KeyData = System.Windows.Forms.Keys.Space Or eventArgs.KeyData = Keys.Enter Then
             ' A left button is passed so that the button check in OnLayoutMouseDown lets the
             ' keyboard toggle through.

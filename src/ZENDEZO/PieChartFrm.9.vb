@@ -279,7 +279,7 @@ Namespace ZENDEZO
     '                                 Components Control
     '===================================================================================
 
-    Private Sub OnRefreshClicked(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnRefreshClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_File_New.Click
 
       'This procedure will reset the chart to defaults.
 
@@ -310,7 +310,7 @@ Namespace ZENDEZO
     '                                   Load Control
     '===================================================================================
 
-    Private Sub OnOpenFileClicked(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnOpenFileClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_File_Load.Click
 
       Dim dialog As New OpenFileDialog
       Dim reader As System.IO.StreamReader

@@ -2031,6 +2031,7 @@ Partial NotInheritable Class PieChartFrm
         Me._checkMajorTicksRight = New RenlevoControls.CheckBoxNC()
         Me._checkMajorTicksLeft = New RenlevoControls.CheckBoxNC()
         Me.BackgroundWorkerFirst = New System.ComponentModel.BackgroundWorker()
+        Me.BackgroundWorkerFirst.WorkerSupportsCancellation = True
         Me.btnAxis1Line = New RenlevoControls.SplitButton()
         Me.btnAxis2GridMax = New RenlevoControls.SplitButton()
         Me.btnAxis2GridMin = New RenlevoControls.SplitButton()
@@ -6776,6 +6777,9 @@ Partial NotInheritable Class PieChartFrm
         Me.PageTabControl.ResumeLayout(False)
         Me.FormBackPanel.ResumeLayout(False)
         Me.tabPanel12.ResumeLayout(False)
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File, Me.HelpAboutItem})
+        Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_New, Me.Menu_File_Load, Me.Menu_File_Save, Me.Menu_File_OK, Me.Menu_File_Cancel})
+        Me.HelpAboutItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Help_Plot, Me.Menu_Help_CommonComponents})
         Me.ResumeLayout(False)
 
     End Sub

@@ -328,11 +328,11 @@ Partial Public NotInheritable Class ProbPlotFrm
         Close()
     End Sub
 
-    Private Sub OpenHelpPage(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenHelpPage(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_Help_Plot.Click
         HelpLauncher.OpenHelpTopic(StringTable.ReadString(319234), 0)
     End Sub
 
-    Private Sub OpenReference(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenReference(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_Help_CommonComponents.Click
         HelpLauncher.OpenHelpTopic(StringTable.ReadString(55222), 0)
     End Sub
 

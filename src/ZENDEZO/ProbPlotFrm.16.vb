@@ -9,7 +9,7 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class ProbPlotFrm
     Inherits Form
 
-    Private Sub DoProbPlotWork(ByVal d As Object, ByVal e As DoWorkEventArgs)
+    Private Sub DoProbPlotWork(ByVal d As Object, ByVal e As DoWorkEventArgs) Handles CalculationWorker.DoWork
 
         Dim PPL As ProbPlotType
         Dim PPL1 As ProbPlotInType
@@ -38,7 +38,7 @@ Partial Public NotInheritable Class ProbPlotFrm
 
     End Sub
 
-    Private Sub OnProbPlotCompleted(ByVal d As Object, ByVal e As RunWorkerCompletedEventArgs)
+    Private Sub OnProbPlotCompleted(ByVal d As Object, ByVal e As RunWorkerCompletedEventArgs) Handles CalculationWorker.RunWorkerCompleted
 
         If Not e.Cancelled Then
 

@@ -311,7 +311,7 @@ Partial Public NotInheritable Class ProbPlotFrm
 
     End Sub
 
-    Private Sub OnNextStepClicked(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnNextStepClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_Detach.Click
 
         ' A PlotHeight of 0 is switched to 1. Any other value shows MetaDisplayForm instead. In
         ' both cases the value is then saved and a redraw is started.
@@ -350,7 +350,7 @@ Partial Public NotInheritable Class ProbPlotFrm
 
     End Sub
 
-    Private Sub OnGraphicsOptionChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnGraphicsOptionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckCancelInteractive.CheckedChanged
 
         ' Which global setting the check box drives depends on the plot type. For other types the
         ' check box changes nothing.

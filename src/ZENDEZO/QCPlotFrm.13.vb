@@ -313,7 +313,7 @@ Partial Public Class QCPlotFrm
 		
 	End Sub
 	
-	Private Sub SetPlotTitle(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub SetPlotTitle(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_Help_Plot.Click
 		Dim topic As String
 		' RunRuleOne and RunRuleFive open the same topic. Plot types not listed here open no help.
 		Select Case Plot.PlotType

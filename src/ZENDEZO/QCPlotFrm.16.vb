@@ -404,7 +404,7 @@ Partial Public NotInheritable Class QCPlotFrm
         End With
     End Sub
 
-    Private Sub PlotBackgroundWork(ByVal d As Object, ByVal e As DoWorkEventArgs)
+    Private Sub PlotBackgroundWork(ByVal d As Object, ByVal e As DoWorkEventArgs) Handles PlotWorker.DoWork
         Dim PlotIn As ChartPresets.QCPlotInType
         Dim PlotOut As ChartPresets.QCPlotType
         Dim Worker As BackgroundWorker
@@ -415,16 +415,16 @@ Partial Public NotInheritable Class QCPlotFrm
         PlotOut = CType(CType(e.Argument(0), ChartPresets.QCPlotType).Clone(), ChartPresets.QCPlotType)
         PlotIn = CType(CType(e.Argument(1), ChartPresets.QCPlotInType).Clone(), ChartPresets.QCPlotInType)
 
-        Worker = BackgroundWorker
+        Worker = PlotWorker
         Call ChartPresets.RenderChart(PlotIn, PlotOut, Worker, PlotInput.SingleValFlag)
-        BackgroundWorker = Worker
+        PlotWorker = Worker
     End Sub
 
     ''' <summary>
     ''' Runs after every plot run, cancelled or not. The picture is reloaded only for a finished
     ''' run, and only while the form is initialized and not minimized.
     ''' </summary>
-    Private Sub PlotWorkCompleted(ByVal d As Object, ByVal e As RunWorkerCompletedEventArgs)
+    Private Sub PlotWorkCompleted(ByVal d As Object, ByVal e As RunWorkerCompletedEventArgs) Handles PlotWorker.RunWorkerCompleted
         If Not e.Cancelled Then
             If _initialized Then
                 If Not WindowState = FormWindowState.Minimized Then

@@ -194,7 +194,7 @@ Partial Public NotInheritable Class QCPlotFrm
         End If
     End Sub
 
-    Private Sub OnPageChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnPageChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_Detach.Click
         ' The first call only sets PlotHeight to 1; later calls show and restore the display form.
         If GlobalSettings.PlotHeight = 0 Then
             GlobalSettings.PlotHeight = 1

@@ -104,7 +104,7 @@ Partial Public NotInheritable Class QCPlotFrm
         _isLoading2 = True
         ' When _legendColumnCount is 1, the worker is asked to cancel and the chart file is kept.
         ' The file is deleted only when the count is 0.
-        If _legendColumnCount = 1 Then BackgroundWorker1.CancelAsync()
+        If _legendColumnCount = 1 Then PlotWorker.CancelAsync()
         If PathHelper.IsEmptyName(PlotInput.SPL.MetaFileName) <> 0 AndAlso _legendColumnCount = 0 Then PathHelper.DeleteFile(PlotInput.SPL.MetaFileName)
 
     End Sub

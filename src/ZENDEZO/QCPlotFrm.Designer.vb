@@ -2624,6 +2624,7 @@ Partial Class QCPlotFrm
         Me.Label19 = New RenlevoControls.LabelNC()
         Me.Panel64 = New RenlevoControls.PanelNC()
         Me.PlotWorker = New System.ComponentModel.BackgroundWorker()
+        Me.PlotWorker.WorkerSupportsCancellation = True
         Me.CheckBox52 = New RenlevoControls.CheckBoxNC()
         Me.Button47 = New RenlevoControls.ButtonNC()
         Me.OrangeButton50 = New RenlevoControls.ButtonOrange()
@@ -4501,7 +4502,6 @@ Partial Class QCPlotFrm
         Me.MenuStrip1.Items.Add(Me.PrintMenuItem)
         Me.MenuStrip1.Items.Add(Me.SecondSeparator)
         Me.MenuStrip1.Items.Add(Me.OpenMenuItem)
-        Me.MenuStrip1.Items.Add(Me.UndoMenuItem)
         Me.MenuStrip1.Items.Add(Me.CloseMenuItem)
         Me.MenuStrip1.Items.Add(Me.ImageMenuItem)
         Me.MenuStrip1.Items.Add(Me.menuHelpCommonComponents)
@@ -4527,17 +4527,9 @@ Partial Class QCPlotFrm
         Me.MenuStrip1.Items.Add(Me.TSM2_9)
         Me.MenuStrip1.Items.Add(Me.TSM2_10)
         Me.MenuStrip1.Items.Add(Me.TSM2_11)
-        Me.MenuStrip1.Items.Add(Me.Menu_File)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_New)
         Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem1)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_Load)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_Save)
         Me.MenuStrip1.Items.Add(Me._MnuFile_15)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_OK)
         Me.MenuStrip1.Items.Add(Me.Menu_Help)
-        Me.MenuStrip1.Items.Add(Me.Menu_Help_Plot)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_Cancel)
-        Me.MenuStrip1.Items.Add(Me.Menu_Help_CommonComponents)
         Me.MenuStrip1.Items.Add(Me.tms6Item1)
         Me.MenuStrip1.Items.Add(Me.tms6Item2)
         Me.MenuStrip1.Items.Add(Me.tms6Item3)
@@ -6342,6 +6334,9 @@ Partial Class QCPlotFrm
         Me.Controls.Add(Me.Button47)
         Me.Controls.Add(Me.OrangeButton50)
         Me.Name = "QCPlotFrm"
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File, Me.UndoMenuItem})
+        Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_New, Me.Menu_File_Load, Me.Menu_File_Save, Me.Menu_File_OK, Me.Menu_File_Cancel})
+        Me.UndoMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Help_Plot, Me.Menu_Help_CommonComponents})
         Me.ResumeLayout(False)
     End Sub
 End Class

@@ -31,7 +31,7 @@ Partial Public NotInheritable Class QCPlotFrm
 	Friend WithEvents SplitButton15 As SplitButton
 	Friend WithEvents CheckedListThree As CheckedListBox
 
-	Private Sub ShowMessageClick(ByVal d As Object, ByVal e As EventArgs)
+	Private Sub ShowMessageClick(ByVal d As Object, ByVal e As EventArgs) Handles Menu_Help_CommonComponents.Click
 
 		'Help
 		Dim topic As String = StringTable.ReadString(55222)

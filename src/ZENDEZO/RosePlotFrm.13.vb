@@ -225,7 +225,7 @@ Partial Public NotInheritable Class RosePlotFrm
 
    End Sub
 
-   Private Sub OnPictureCheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub OnPictureCheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowValuesCheckBox.CheckedChanged
 
       ' While _handlersActive is False, changes to the check box do not touch the picture box.
       If _handlersActive Then

@@ -408,13 +408,13 @@ Partial Public NotInheritable Class RosePlotFrm
 
 #Region "Popout"
 
-	Private Sub ActivateNcButton(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub ActivateNcButton(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles OkButton.MouseEnter
 		Dim Target As Button = GetOkButton()
 		ChartHelpers.ApplyToggleButtonStyle(True, Target)
 		OkButton2 = CType(Target, ButtonNC)
 	End Sub
 
-	Private Sub DeactivateNcButton(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub DeactivateNcButton(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles OkButton.MouseLeave
 		Dim Target As Button = GetOkButton()
 		ChartHelpers.ApplyToggleButtonStyle(False, Target)
 		OkButton2 = CType(Target, ButtonNC)

@@ -7,7 +7,7 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class RosePlotFrm
   Inherits System.Windows.Forms.Form
 
-	Private Sub OnPanelMouseDown(ByVal Sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+	Private Sub OnPanelMouseDown(ByVal Sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles OkButton.MouseDown
 
 		If e.Button = MouseButtons.Left Then
 			Dim EnableVal As Boolean = (GlobalSettings.PlotWidth = 0)
@@ -16,7 +16,7 @@ Partial Public NotInheritable Class RosePlotFrm
 
 	End Sub
 
-	Private Sub OnMetaDisplayClick(ByVal Sender As Object, ByVal e As System.EventArgs)
+	Private Sub OnMetaDisplayClick(ByVal Sender As Object, ByVal e As System.EventArgs) Handles Btn_Detach.Click
 
 		Dim CurViewOutputVal As Integer = GlobalSettings.PlotHeight
 
@@ -42,7 +42,7 @@ Partial Public NotInheritable Class RosePlotFrm
 		CType(CancelButtonOrange, System.Windows.Forms.Button).PerformClick()
 	End Sub
 
-  Private Sub OnKeyActivate(ByVal Sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+  Private Sub OnKeyActivate(ByVal Sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles OkButton.KeyDown
     If e.KeyData = Keys.Space Or e.KeyData = Keys.Return Then
       ' Space and Return go through the mouse path with a synthetic left click, so the keyboard
       ' toggles the panel the same way.
@@ -65,20 +65,20 @@ Partial Public NotInheritable Class RosePlotFrm
 
 	End Sub
 
-	Private Sub RunPlotCommand(ByVal Sender As Object, ByVal e As System.EventArgs)
+	Private Sub RunPlotCommand(ByVal Sender As Object, ByVal e As System.EventArgs) Handles buttonNc1.Click
 
     ResourceParser.LoadTextEntries()
 
 	End Sub
 
-	Private Sub SyncCheckBoxSettings(ByVal Sender As Object, ByVal e As System.EventArgs)
+	Private Sub SyncCheckBoxSettings(ByVal Sender As Object, ByVal e As System.EventArgs) Handles checkCancelInteractive.CheckedChanged
 
 		' 0 or 1 updates IsPrinting, 2 updates IsSaved, any other value changes neither.
 		Select Case Input.SPL.GraphicsInitType
       Case 0, 1
-        GlobalSettings.IsPrinting = CType(ShowLegendCheck, System.Windows.Forms.CheckBox).Checked
+        GlobalSettings.IsPrinting = CType(checkCancelInteractive, System.Windows.Forms.CheckBox).Checked
       Case 2
-				GlobalSettings.IsSaved = CType(ShowLegendCheck, System.Windows.Forms.CheckBox).Checked
+				GlobalSettings.IsSaved = CType(checkCancelInteractive, System.Windows.Forms.CheckBox).Checked
 		End Select
 
 	End Sub

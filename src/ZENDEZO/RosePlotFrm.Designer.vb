@@ -313,7 +313,6 @@ Partial NotInheritable Class RosePlotFrm
     Friend WithEvents SeventeenthRadioButton As RenlevoControls.RadioButtonNC
     Friend WithEvents SeventhRadioButton As RenlevoControls.RadioButtonNC
     Friend WithEvents ShowGridCheckBox As RenlevoControls.CheckBoxNC
-    Friend WithEvents ShowLegendCheck As RenlevoControls.CheckBoxNC
     Friend WithEvents ShowLegendCheckBox As RenlevoControls.CheckBoxNC
     Friend WithEvents ShowValuesCheckBox As RenlevoControls.CheckBoxNC
     Friend WithEvents SixteenthRadioButton As RenlevoControls.RadioButtonNC
@@ -2033,7 +2032,6 @@ Partial NotInheritable Class RosePlotFrm
         Me.SeventeenthRadioButton = New RenlevoControls.RadioButtonNC()
         Me.SeventhRadioButton = New RenlevoControls.RadioButtonNC()
         Me.ShowGridCheckBox = New RenlevoControls.CheckBoxNC()
-        Me.ShowLegendCheck = New RenlevoControls.CheckBoxNC()
         Me.ShowLegendCheckBox = New RenlevoControls.CheckBoxNC()
         Me.ShowValuesCheckBox = New RenlevoControls.CheckBoxNC()
         Me.SixteenthRadioButton = New RenlevoControls.RadioButtonNC()
@@ -3441,7 +3439,6 @@ Partial NotInheritable Class RosePlotFrm
         Me._tabPanel12.Controls.Add(Me.SeventeenthRadioButton)
         Me._tabPanel12.Controls.Add(Me.SeventhRadioButton)
         Me._tabPanel12.Controls.Add(Me.ShowGridCheckBox)
-        Me._tabPanel12.Controls.Add(Me.ShowLegendCheck)
         Me._tabPanel12.Controls.Add(Me.ShowLegendCheckBox)
         Me._tabPanel12.Controls.Add(Me.ShowValuesCheckBox)
         Me._tabPanel12.Controls.Add(Me.SixteenthRadioButton)
@@ -5377,7 +5374,6 @@ Partial NotInheritable Class RosePlotFrm
         Me.SeventeenthRadioButton.Name = "SeventeenthRadioButton"
         Me.SeventhRadioButton.Name = "SeventhRadioButton"
         Me.ShowGridCheckBox.Name = "ShowGridCheckBox"
-        Me.ShowLegendCheck.Name = "ShowLegendCheck"
         Me.ShowLegendCheckBox.Name = "ShowLegendCheckBox"
         Me.ShowValuesCheckBox.Name = "ShowValuesCheckBox"
         Me.SixteenthRadioButton.Name = "SixteenthRadioButton"
@@ -5566,6 +5562,9 @@ Partial NotInheritable Class RosePlotFrm
         Me.PanelFormBack1.ResumeLayout(False)
         Me.tabControlNc1.ResumeLayout(False)
         Me._tabPanel12.ResumeLayout(False)
+        Me.menuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File, Me.AboutMenuItem})
+        Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_New, Me.Menu_File_Load, Me.Menu_File_Save, Me.Menu_File_OK, Me.Menu_File_Cancel})
+        Me.AboutMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Help_Plot, Me.Menu_Help_CommonComponents})
         Me.ResumeLayout(False)
 
     End Sub

@@ -282,20 +282,20 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
         Return MoveFocus
     End Function
 
-    Private Sub OnEnableClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnEnableClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ResetButton.MouseEnter
         ChartHelpers.ApplyToggleButtonStyle(True, Me.ResetButton)
 
     End Sub
 
-    Private Sub OnDisableClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnDisableClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ResetButton.MouseLeave
         ChartHelpers.ApplyToggleButtonStyle(False, Me.ResetButton)
 
     End Sub
-    Private Sub OnPanelMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnPanelMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ResetButton.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Left Then ChartHelpers.TogglePanelCollapse((GlobalSettings.PlotWidth = 0), Me.ResetButton, Me.CurvedPanel, Me.SidePanel, Me.MainSplitContainer)
     End Sub
 
-    Private Sub OnKeyPressActivate(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnKeyPressActivate(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ResetButton.KeyDown
         ' KeyData includes modifiers, so Shift+Enter or Ctrl+Space will not match.
         If e.KeyData = Keys.Space Or e.KeyData = Keys.Enter Then OnPanelMouseDown(sender, New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
 

@@ -12,7 +12,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 	
 	
 	
-	Private Sub OnShowMetaDisplayClick(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnShowMetaDisplayClick(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles Btn_Detach.Click
 		
         ' Legend columns are reset to 1 before the dialog opens, and the value is stored only
         ' after it has been shown, so a change made in the dialog is what gets saved.
@@ -47,7 +47,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 		ExportButton.PerformClick()
 		
 	End Sub
-	Private Sub OnRefreshChartClick(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnRefreshChartClick(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles ShowLegendCheckBox.CheckedChanged
 		
 		' Before initialization this does nothing.
 		If _isInitialized Then
@@ -67,7 +67,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 		
 	End Sub
 	
-	Private Sub OnOrientationRadioMouseDown(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+	Private Sub OnOrientationRadioMouseDown(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Chart1.MouseUp
 		
 		
 		'Update the plot orientation controls
@@ -117,7 +117,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 		
 	End Sub
 	
-	Private Sub OnDefaultsClick(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnDefaultsClick(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles Button32.Click
 		
 		ResourceParser.LoadTextEntries()
 		

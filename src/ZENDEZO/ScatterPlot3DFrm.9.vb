@@ -7,7 +7,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 
 #Region " Write to Output File "
 
-	Private Sub ExportDataClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub ExportDataClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Menu_File_Save.Click
 		Dim oSave As SaveFileDialog = New SaveFileDialog
 		With oSave
 			.Filter = StringTable.ReadString(348184)
@@ -51,7 +51,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 	End Sub
 
 
-	Private Sub OpenGuideClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OpenGuideClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Menu_Help_CommonComponents.Click
 		Dim helpString As String = StringTable.ReadString(55222)
 		Dim rootDir As Integer = 0
 		HelpLauncher.OpenHelpTopic(helpString, rootDir)

@@ -5029,6 +5029,9 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
         Me.TabPage8.Controls.Add(Me.tabPanel8)
         Me.ShapeContainer2.Shapes.Add(Me.RectangleShape1)
         Me.Name = "ScatterPlot3DFrm"
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File, Me.MenuItem1})
+        Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_New, Me.Menu_File_Load, Me.Menu_File_Save, Me.Menu_File_OK, Me.Menu_File_Cancel})
+        Me.MenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Help_Plot, Me.Menu_Help_CommonComponents})
         Me.ResumeLayout(False)
     End Sub
 

@@ -232,7 +232,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
         StartRenderWorker()
     End Sub
 
-    Private Sub OpenDataFileClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OpenDataFileClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_File_Load.Click
         'Open the selected file
         Dim Fd As OpenFileDialog = New OpenFileDialog()
         Dim Stream As StreamReader
@@ -263,7 +263,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
     End Sub
 
 #Disable Warning IDE1006 ' Naming Styles
-    Private Sub SaveDataFileClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SaveDataFileClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_File_Save.Click
 #Enable Warning IDE1006 ' Naming Styles
         Dim F1 As New SaveFileDialog()
         With F1
@@ -301,13 +301,13 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
     End Sub
 
 #Disable Warning IDE1006 ' Naming Styles
-    Private Sub ShowHelpClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ShowHelpClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_Help_Plot.Click
 #Enable Warning IDE1006 ' Naming Styles
         HelpLauncher.OpenHelpTopic(StringTable.ReadString(158889), 0)
     End Sub
 
 #Disable Warning IDE1006 ' Naming Styles
-    Private Sub ShowHelpAltClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ShowHelpAltClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_Help_CommonComponents.Click
 #Enable Warning IDE1006 ' Naming Styles
         HelpLauncher.OpenHelpTopic(StringTable.ReadString(55222), 0)
     End Sub

@@ -135,19 +135,19 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
     End Function
 
 
-    Private Sub EnableButton(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub EnableButton(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button023.MouseEnter
         Dim vButton As Button = Button023
         ChartHelpers.ApplyToggleButtonStyle(True, vButton)
         Button022 = vButton
     End Sub
 
-    Private Sub DisableButton(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DisableButton(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button023.MouseLeave
         Dim vButton As Button = Button023
         ChartHelpers.ApplyToggleButtonStyle(False, vButton)
         Button022 = vButton
     End Sub
 
-	Private Sub RefreshLayout(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+	Private Sub RefreshLayout(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Button023.MouseDown
 
         If eventArgs.Button = MouseButtons.Left Then
             Dim vCollapse As Boolean = GlobalSettings.PlotWidth = 0
@@ -164,7 +164,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 
     End Sub
 	
-	Private Sub OnActivateKey(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+	Private Sub OnActivateKey(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles Button023.KeyDown
         If eventArgs.KeyData = Keys.Space Or eventArgs.KeyData = Keys.Enter Then
             ' A synthetic left click lets Space and Enter pass the left-button check in
             ' RefreshLayout.
@@ -172,7 +172,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
         End If
 	End Sub
 
-    Private Sub ContinueWizard(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ContinueWizard(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_Detach.Click
 
         Dim pFormStillLoadingDisplaysHoldForClosing As Form
 
@@ -203,7 +203,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
     End Sub
 
 
-    Private Sub UpdatePictureVisibility(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub UpdatePictureVisibility(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox063.CheckedChanged
 
         ' Skipped until _isLoaded is set, so checkbox changes made while loading have no effect.
         If _isLoaded Then
@@ -219,7 +219,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 
     End Sub
 
-	Private Sub StoreCheckboxSetting(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub StoreCheckboxSetting(ByVal sender As Object, ByVal e As System.EventArgs) Handles Check10.CheckedChanged
 
 		' Types 0 and 1 store into IsPrinting and type 2 into IsSaved. Any other type stores
 		' nothing.

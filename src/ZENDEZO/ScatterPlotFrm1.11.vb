@@ -390,7 +390,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 
     End Sub
 
-    Private Sub DoRender(ByVal d As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub DoRender(ByVal d As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
 
         Dim theInput As LegendStructures.ScatterPlotInType
         Dim thePlot As LegendStructures.ScatterPlotType
@@ -404,7 +404,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 
     End Sub
 
-    Private Sub OnRenderCompleted(ByVal d As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub OnRenderCompleted(ByVal d As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
 
         If Not e.Cancelled Then
             ' The image is shown only once the form is initialized and not minimized. A skipped

@@ -136,7 +136,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 
     End Function
 
-    Private Sub OnEnableClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnEnableClick(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonNC2.MouseEnter
 
         Dim btn As Button = GetButtonNC2()
         ChartHelpers.ApplyToggleButtonStyle(True, btn)
@@ -144,7 +144,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 
     End Sub
 
-    Private Sub OnDisableClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnDisableClick(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonNC2.MouseLeave
 
         Dim btn As Button = GetButtonNC2()
         ChartHelpers.ApplyToggleButtonStyle(False, btn)
@@ -152,7 +152,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 
     End Sub
 
-    Private Sub OnLayoutMouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub OnLayoutMouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles ButtonNC2.MouseDown
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
 
@@ -173,7 +173,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 
     End Sub
 
-    Private Sub OnActivateKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
+    Private Sub OnActivateKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles ButtonNC2.KeyDown
 
         ' Space and Return act as a left click on the collapse control.
         If e.KeyData = Keys.Space Or e.KeyData = Keys.Return Then

@@ -254,7 +254,7 @@ Namespace ZENDEZO
 				End If
 			End With
 		End Sub
-		Private Sub OnSaveDataClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+		Private Sub OnSaveDataClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Menu_File_Save.Click
 			Dim Fd As SaveFileDialog = New SaveFileDialog()
 			Dim MyStreamWriter As System.IO.StreamWriter
 

@@ -21,12 +21,12 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         Me.Close()
     End Sub
 
-    Private Sub OnHelpTopicOneClicked(ByVal ByEventSender As System.Object, ByVal ByEventArgs As System.EventArgs)
+    Private Sub OnHelpTopicOneClicked(ByVal ByEventSender As System.Object, ByVal ByEventArgs As System.EventArgs) Handles Menu_Help_Plot.Click
         Dim Topic As String = Reporting.StringTable.ReadString(158889)
         Reporting.HelpLauncher.OpenHelpTopic(Topic, 0)
     End Sub
 
-    Private Sub OnHelpTopicTwoClicked(ByVal ByEventSender As System.Object, ByVal ByEventArgs As System.EventArgs)
+    Private Sub OnHelpTopicTwoClicked(ByVal ByEventSender As System.Object, ByVal ByEventArgs As System.EventArgs) Handles Menu_Help_CommonComponents.Click
         Dim Topic As String = Reporting.StringTable.ReadString(55222)
         Reporting.HelpLauncher.OpenHelpTopic(Topic, 0)
     End Sub

@@ -3435,6 +3435,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         Me.TextBoxI = New RenlevoControls.TextBoxNC()
         Me.TextBoxH = New RenlevoControls.TextBoxNC()
         Me.BackgroundWorker1 = New System.ComponentModel.BackgroundWorker()
+        Me.BackgroundWorker1.WorkerSupportsCancellation = True
         Me.PictureBoxNC1 = New RenlevoControls.PictureBoxNC()
         Me.ButtonB = New RenlevoControls.ButtonNC()
         Me.Button114 = New RenlevoControls.ButtonNC()
@@ -6155,17 +6156,9 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         Me.MenuStrip1.Items.Add(Me.TSM2_9)
         Me.MenuStrip1.Items.Add(Me.TSM2_10)
         Me.MenuStrip1.Items.Add(Me.TSM2_11)
-        Me.MenuStrip1.Items.Add(Me.Menu_File)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_New)
         Me.MenuStrip1.Items.Add(Me.ToolStripMenuItem1)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_Load)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_Save)
         Me.MenuStrip1.Items.Add(Me._MnuFile_15)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_OK)
-        Me.MenuStrip1.Items.Add(Me.Menu_File_Cancel)
         Me.MenuStrip1.Items.Add(Me.Menu_Help)
-        Me.MenuStrip1.Items.Add(Me.Menu_Help_Plot)
-        Me.MenuStrip1.Items.Add(Me.Menu_Help_CommonComponents)
         Me.MenuStrip1.Items.Add(Me.menuFile)
         Me.MenuStrip1.Items.Add(Me.menuFileNew)
         Me.MenuStrip1.Items.Add(Me.toolStripSeparator1)
@@ -6175,7 +6168,6 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         Me.MenuStrip1.Items.Add(Me.menuFileOk)
         Me.MenuStrip1.Items.Add(Me.menuFileCancel)
         Me.MenuStrip1.Items.Add(Me.PrintMenuItem)
-        Me.MenuStrip1.Items.Add(Me.FileMenuItem)
         Me.MenuStrip1.Items.Add(Me.FileMenuItem2)
         '
         'shapeContainer2
@@ -8267,6 +8259,9 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         Me.Controls.Add(Me.InsidePosRadio10)
         Me.Controls.Add(Me.ExtraControl)
         Me.Name = "ScatterPlotFrm1"
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File, Me.FileMenuItem})
+        Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_New, Me.Menu_File_Load, Me.Menu_File_Save, Me.Menu_File_OK, Me.Menu_File_Cancel})
+        Me.FileMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Help_Plot, Me.Menu_Help_CommonComponents})
         Me.ResumeLayout(False)
     End Sub
 End Class

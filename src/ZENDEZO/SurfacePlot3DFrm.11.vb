@@ -280,7 +280,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 		HelpLauncher.OpenHelpTopic(ID, 0)
 	End Sub
 
-	Private Sub ShowSurfaceHelp(ByVal d As Object, ByVal e As System.EventArgs)
+	Private Sub ShowSurfaceHelp(ByVal d As Object, ByVal e As System.EventArgs) Handles Menu_Help_CommonComponents.Click
 		Dim ID As String = StringTable.ReadString(55222)
 		HelpLauncher.OpenHelpTopic(ID, 0)
 	End Sub

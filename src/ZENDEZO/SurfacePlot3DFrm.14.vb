@@ -295,7 +295,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
     End Sub
 
-    Private Sub OnNumericMenuItemSelected(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnNumericMenuItemSelected(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TMS6_1.Click, TMS6_2.Click, TMS6_3.Click, TMS6_4.Click, TMS6_5.Click, TMS6_6.Click, TMS6_7.Click, TMS6_8.Click, TMS6_9.Click, TMS6_10.Click, TMS6_11.Click
 
         Dim item As System.Windows.Forms.ToolStripMenuItem
         Dim menu As System.Windows.Forms.ContextMenuStrip
@@ -314,7 +314,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
     End Sub
 
-    Private Sub OnNumericMenuItemChosen(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnNumericMenuItemChosen(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSM2_1.Click, TSM2_2.Click, TSM2_3.Click, TSM2_4.Click, TSM2_5.Click, TSM2_6.Click, TSM2_7.Click, TSM2_8.Click, TSM2_9.Click, TSM2_10.Click, TSM2_11.Click
 
         Dim item As System.Windows.Forms.ToolStripMenuItem
         Dim menu As System.Windows.Forms.ContextMenuStrip

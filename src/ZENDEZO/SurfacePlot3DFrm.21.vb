@@ -6,7 +6,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
 
 #Region " Private Subroutines "
-    Private Sub ShowMetaDisplay3D(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ShowMetaDisplay3D(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_Detach.Click
         ' LegendColumns is set to 1 before ExecuteProgram reads it, so the program always receives
         ' "1" here.
         GlobalSettings.LegendColumns = 1
@@ -50,7 +50,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         ChartControl = Chart
     End Sub
 
-    Private Sub HandleMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub HandleMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ChartControl.MouseUp
         ' The spin boxes are synced from the projection before the refresh, so the redraw uses the
         ' angles the user just dragged to.
         UpdateOrientationControls()
@@ -58,7 +58,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         RefreshPlot(True)
     End Sub
 
-    Private Sub HandleChartMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub HandleChartMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ChartControl.MouseDown
         ' A left-button press only copies the current view angles into the spin boxes. Any other
         ' button falls through to the hit test, which sets the cursor for the element under the
         ' pointer.
@@ -85,7 +85,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         P = Nothing
     End Sub
 
-    Private Sub InvokeAuxiliaryAction(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub InvokeAuxiliaryAction(ByVal sender As Object, ByVal e As System.EventArgs) Handles RunButton.Click
         ResourceParser.LoadTextEntries()
     End Sub
 

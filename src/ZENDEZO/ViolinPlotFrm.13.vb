@@ -42,7 +42,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
         Close()
     End Sub
 
-    Private Sub OnPlotTypeChanged(sender As Object, e As EventArgs)
+    Private Sub OnPlotTypeChanged(sender As Object, e As EventArgs) Handles AboutMenuItem.Click
         ' Only the listed plot types open a help topic; any other type does nothing.
         Select Case _violinPlot.PlotType
             Case Enums.PlotKind.BoxPlot2
@@ -60,7 +60,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
         End Select
     End Sub
 
-    Private Sub OnHelpClick(sender As Object, e As EventArgs)
+    Private Sub OnHelpClick(sender As Object, e As EventArgs) Handles Menu_Help_CommonComponents.Click
         HelpLauncher.OpenHelpTopic(StringTable.ReadString(55222), 0)
     End Sub
 #Region " These Subs/Functions store a task-pane's attributes. "

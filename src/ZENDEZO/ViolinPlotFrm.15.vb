@@ -6,7 +6,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
 
 #Region "Form Initialization Code"
 
-	Private Sub OnSpinMenuItemClick(ByVal Sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub OnSpinMenuItemClick(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles TMS6_1.Click, TMS6_2.Click, TMS6_3.Click, TMS6_4.Click, TMS6_5.Click, TMS6_6.Click, TMS6_7.Click, TMS6_8.Click, TMS6_9.Click, TMS6_10.Click, TMS6_11.Click
 		Dim NumPoints As Integer
 		' The menu's SourceControl is the control that opened it. The cast fails unless that
 		' control is a NumericUpDown.
@@ -20,7 +20,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
 
 	End Sub
 
-	Private Sub OnSpinMenuItemClickCopy(ByVal Sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub OnSpinMenuItemClickCopy(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles TSM2_1.Click, TSM2_2.Click, TSM2_3.Click, TSM2_4.Click, TSM2_5.Click, TSM2_6.Click, TSM2_7.Click, TSM2_8.Click, TSM2_9.Click, TSM2_10.Click, TSM2_11.Click
 		Dim NumPoints As Integer
 		Dim mctx As System.Windows.Forms.ContextMenuStrip = CType(CType(Sender, System.Windows.Forms.ToolStripMenuItem).Owner, System.Windows.Forms.ContextMenuStrip)
 		Dim ctlTxt As NumericUpDown = CType(mctx.SourceControl, NumericUpDown)

@@ -95,7 +95,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
     End Sub
 
 
-    Private Sub RunPlotWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub RunPlotWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles PlotWorker.DoWork
         Dim TempData As LegendRenderer.ViolinPlotStructure = CType(e.Argument(0), LegendRenderer.ViolinPlotStructure).Clone
         Dim StartData As LegendRenderer.ViolinPlotInStructure = CType(e.Argument(1), LegendRenderer.ViolinPlotInStructure).Clone
         Dim Worker As BackgroundWorker = PlotWorker
@@ -103,7 +103,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
         PlotWorker = Worker
     End Sub
 
-    Private Sub OnPlotWorkCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub OnPlotWorkCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles PlotWorker.RunWorkerCompleted
         ' A cancelled run neither loads the picture nor advances _formIndex.
         If e.Cancelled = False Then
             If _isReady = True Then

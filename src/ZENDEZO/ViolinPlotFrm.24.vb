@@ -346,14 +346,14 @@ Partial Public NotInheritable Class ViolinPlotFrm
         Return ReturnKeyPress
     End Function
 
-    Private Sub OnEnableClick(sender As Object, e As EventArgs)
+    Private Sub OnEnableClick(sender As Object, e As EventArgs) Handles RunButton.MouseEnter
         Dim RunButton As Button = GetRunButton()
         ChartHelpers.ApplyToggleButtonStyle(True, RunButton)
         ' The cast throws if the run button is not a ButtonNC.
         RunButton = CType(RunButton, ButtonNC)
     End Sub
 
-    Private Sub OnDisableClick(sender As Object, e As EventArgs)
+    Private Sub OnDisableClick(sender As Object, e As EventArgs) Handles RunButton.MouseLeave
         Dim RunButton As Button = GetRunButton()
         ChartHelpers.ApplyToggleButtonStyle(False, RunButton)
         RunButton = CType(RunButton, ButtonNC)

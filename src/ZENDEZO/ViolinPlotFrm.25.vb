@@ -15,7 +15,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
     '-------------------------- Event Procedures ----------------------------------------
     '------------------------------------------------------------------------------------
 #Region " Event Procedures "
-    Private Sub OnPanelMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnPanelMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles RunButton.MouseClick
 
         If e.Button <> Windows.Forms.MouseButtons.Left Then Exit Sub
         ' A PlotWidth of zero means the panel collapses. Any other value expands it.
@@ -33,14 +33,14 @@ Partial Public NotInheritable Class ViolinPlotFrm
         RunButton = CType(runButton, ButtonNC)
 
     End Sub
-    Private Sub OnPanelKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnPanelKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles RunButton.KeyDown
 
         ' KeyData includes modifiers, so only plain Space or Enter match. Either key replays a
         ' left click so the keyboard toggles the panel the same way.
         If e.KeyData = Keys.Space Or e.KeyData = Keys.Enter Then OnPanelMouseClick(sender, New MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
 
     End Sub
-    Private Sub OnViewToggleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnViewToggleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_Detach.Click
 
         ' Zero switches to mode 1. Any other value is kept and the meta display form is shown
         ' instead.
