@@ -20,39 +20,39 @@ Partial Public NotInheritable Class OddsRatioFrm
         Select Case _selectedCalculation
 
             Case CalculationType.ExampleOne
-                _proportionOne = SpecialFunctions.ParseDouble(TextBoxNC49.Text)
+                _proportionOne = SpecialFunctions.ParseDouble(FirstTextBox.Text)
                 _proportionTwo = SpecialFunctions.ParseDouble(SecondTextBox.Text)
 
             Case CalculationType.ExampleTwo
-                _proportionTwo = SpecialFunctions.ParseDouble(TextBoxNC49.Text)
+                _proportionTwo = SpecialFunctions.ParseDouble(FirstTextBox.Text)
                 _proportionDifference = SpecialFunctions.ParseDouble(SecondTextBox.Text)
 
             Case CalculationType.ExampleThree
-                _proportionTwo = SpecialFunctions.ParseDouble(TextBoxNC49.Text)
+                _proportionTwo = SpecialFunctions.ParseDouble(FirstTextBox.Text)
                 _relativeRisk = SpecialFunctions.ParseDouble(SecondTextBox.Text)
 
             Case CalculationType.ExampleFour
-                _proportionTwo = SpecialFunctions.ParseDouble(TextBoxNC49.Text)
+                _proportionTwo = SpecialFunctions.ParseDouble(FirstTextBox.Text)
                 _oddsRatio = SpecialFunctions.ParseDouble(SecondTextBox.Text)
 
             Case CalculationType.ExampleFive
-                _proportionTwo = SpecialFunctions.ParseDouble(TextBoxNC49.Text)
+                _proportionTwo = SpecialFunctions.ParseDouble(FirstTextBox.Text)
                 _logOddsRatio = SpecialFunctions.ParseDouble(SecondTextBox.Text)
 
             Case CalculationType.ExampleSix
-                _proportionOne = SpecialFunctions.ParseDouble(TextBoxNC49.Text)
+                _proportionOne = SpecialFunctions.ParseDouble(FirstTextBox.Text)
                 _proportionDifference = SpecialFunctions.ParseDouble(SecondTextBox.Text)
 
             Case CalculationType.ExampleSeven
-                _proportionOne = SpecialFunctions.ParseDouble(TextBoxNC49.Text)
+                _proportionOne = SpecialFunctions.ParseDouble(FirstTextBox.Text)
                 _relativeRisk = SpecialFunctions.ParseDouble(SecondTextBox.Text)
 
             Case CalculationType.ExampleEight
-                _proportionOne = SpecialFunctions.ParseDouble(TextBoxNC49.Text)
+                _proportionOne = SpecialFunctions.ParseDouble(FirstTextBox.Text)
                 _oddsRatio = SpecialFunctions.ParseDouble(SecondTextBox.Text)
 
             Case CalculationType.ExampleNine
-                _proportionOne = SpecialFunctions.ParseDouble(TextBoxNC49.Text)
+                _proportionOne = SpecialFunctions.ParseDouble(FirstTextBox.Text)
                 _logOddsRatio = SpecialFunctions.ParseDouble(SecondTextBox.Text)
 
         End Select

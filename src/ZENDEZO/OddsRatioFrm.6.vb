@@ -50,7 +50,7 @@ Partial Public NotInheritable Class OddsRatioFrm
     ''' </summary>
     Private Sub ShowEstimateAndLimit(ByVal PValue As Double, ByVal OR1 As Double)
 
-        TextBoxNC49.Text = If(PValue <> -1.7E+308, Format(PValue, _resultText), "")
+        FirstTextBox.Text = If(PValue <> -1.7E+308, Format(PValue, _resultText), "")
 
         SecondTextBox.Text = If(OR1 = -1.7E+308, "", Format(OR1, _resultText))
 

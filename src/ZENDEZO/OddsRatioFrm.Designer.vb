@@ -8,7 +8,6 @@ Partial Class OddsRatioFrm
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me._mainTabs = New RenlevoControls.TabControlNC()
-        Me.TextBoxNC49 = New RenlevoControls.TextBoxNC()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(OddsRatioFrm))
         Me.PanelFormBack01 = New RenlevoControls.PanelFormBack()
         Me.ChartPanel = New RenlevoControls.PanelNC()
@@ -924,11 +923,6 @@ Partial Class OddsRatioFrm
         '
         Me._mainTabs.Name = "_mainTabs"
         Me.Controls.Add(Me._mainTabs)
-        '
-        'TextBoxNC49
-        '
-        Me.TextBoxNC49.Name = "TextBoxNC49"
-        Me.Controls.Add(Me.TextBoxNC49)
         Me.ResumeLayout(False)
 
     End Sub
@@ -1008,6 +1002,5 @@ Partial Class OddsRatioFrm
     Friend WithEvents InfoToolTip As RenlevoControls.ToolTipNC
 
 
-    Friend WithEvents TextBoxNC49 As RenlevoControls.TextBoxNC
 End Class
 End Namespace
