@@ -124,7 +124,7 @@ Partial Public NotInheritable Class GrdFrm
             RecentButton.Image = ImageFactory.ScaleImage(RecentButton.Image, 1, True)
             FavoritesButton.Image = ImageFactory.ScaleImage(FavoritesButton.Image, 1, True)
             CurrentButton.Image = ImageFactory.ScaleImage(CurrentButton.Image, 1, True)
-            TransformationButton.Image = ImageFactory.ScaleImage(TransformationButton.Image, 1, True)
+            Btn_Transformation.Image = ImageFactory.ScaleImage(Btn_Transformation.Image, 1, True)
             GetClickButtonOrange().Image = ImageFactory.ScaleImage(GetClickButtonOrange().Image, 1, True)
             GetHoverButtonPrimary().Image = ImageFactory.ScaleImage(GetHoverButtonPrimary().Image, 1, True)
             GetActionButtonSecondary().BackgroundImage = ImageFactory.ScaleImage(GetActionButtonSecondary().BackgroundImage, 1, True)
@@ -157,13 +157,13 @@ Partial Public NotInheritable Class GrdFrm
         Dim index As Integer
         Dim buttonName As String = CType(sender, System.Windows.Forms.Button).Name
 
-        If buttonName = OrangeButtonTwo.Name Then
+        If buttonName = Btn_New.Name Then
             Menu_File_New.PerformClick()
         ElseIf buttonName = Btn_Open.Name Then
             Menu_File_Open.PerformClick()
-        ElseIf buttonName = OrangeButtonFour.Name Then
+        ElseIf buttonName = Btn_Last.Name Then
             Menu_File_Last1.PerformClick()
-        ElseIf buttonName = OrangeButtonFive.Name Then
+        ElseIf buttonName = Btn_Save.Name Then
             Menu_File_Save.PerformClick()
         ElseIf buttonName = Button1.Name Then
             Menu_Data_Transformations_RecalcAll.PerformClick()
@@ -181,18 +181,18 @@ Partial Public NotInheritable Class GrdFrm
             GetButton02().Enabled = False
             GetButton02().Enabled = True
         ElseIf buttonName = GetButton01().Name Then
-            TransformationsMenuItem.PerformClick()
+            Menu_Data_Filter_Edit.PerformClick()
             GetButton01().Enabled = False
             GetButton01().Enabled = True
         ElseIf buttonName = GetButtonOrangeSecond().Name Then
             Menu_Data_GroupBy_Edit.PerformClick()
             GetButtonOrangeSecond().Enabled = False
             GetButtonOrangeSecond().Enabled = True
-        ElseIf buttonName = OrangeButtonSix.Name Then
+        ElseIf buttonName = Btn_NavWindow.Name Then
             Menu_Window_PASSHome.PerformClick()
-        ElseIf buttonName = OrangeButtonTen.Name Then
+        ElseIf buttonName = Btn_Output.Name Then
             Menu_Window_Output.PerformClick()
-        ElseIf buttonName = OrangeButtonEleven.Name Then
+        ElseIf buttonName = Btn_OutputGallery.Name Then
             Menu_Window_OutputGallery.PerformClick()
         ElseIf buttonName = OrangeButtonOne.Name Then
             Menu_Help_SpreadsheetHelp.PerformClick()
@@ -200,11 +200,11 @@ Partial Public NotInheritable Class GrdFrm
             Menu_Help_PurchaseInfo.PerformClick()
         ElseIf buttonName = OrangeButton1.Name Then
             GetMenuItem6().PerformClick()
-        ElseIf buttonName = OrangeButtonEight.Name Then
+        ElseIf buttonName = Btn_Fill.Name Then
             Menu_Data_Fill.PerformClick()
-        ElseIf buttonName = OrangeButtonNine.Name Then
+        ElseIf buttonName = Btn_Sort.Name Then
             Menu_Data_Sort.PerformClick()
-        ElseIf buttonName = DataEntrySearchButton.Name Then
+        ElseIf buttonName = Btn_DataEntrySearch.Name Then
             Menu_Data_DataEntrySearch.PerformClick()
         End If
 
@@ -234,22 +234,22 @@ Partial Public NotInheritable Class GrdFrm
 
     End Sub
 
-    Private Sub HideOverlayAndSaveChoice(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HideOverlayAndSaveChoice(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_CloseUpgradeAd.Click
 
-        PanelMain.Visible = False
+        Panel_UpgradeAd.Visible = False
         ' The upgrade ad count is stored as the update-check index, then saved as text.
         GlobalSettings.UpdateCheckFreqIndex = GlobalSettings.UpgradeAdCount
         ImageFactory.SaveSetting(ImageFactory.GridArea.Default2, StringTable.ReadString(184315), StringTable.ReadString(421835), CStr(GlobalSettings.UpdateCheckFreqIndex), True)
 
     End Sub
 
-    Private Sub RunCommand(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RunCommand(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_UpgradeAd.Click
 
         HelpMenuHandlers.OpenHelpTarget(HelpMenuHandlers.HelpTarget.Glossary)
 
     End Sub
 
-    Private Sub ForwardClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ForwardClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button03.Click
 
         Menu_View_Toolbar.PerformClick()
 
@@ -260,7 +260,7 @@ Partial Public NotInheritable Class GrdFrm
     ''' It must be True before a popup can show, and it stays False until one of the
     ''' ReenablePopupAfter handlers runs.
     ''' </summary>
-    Private Sub ShowPopupMode0(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ShowPopupMode0(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Filter.GetWindowReady
 
         If _undoEnabledFlag Then
             _undoEnabledFlag = False
@@ -268,7 +268,7 @@ Partial Public NotInheritable Class GrdFrm
             ' The integer is cast straight to PopupState, so it must match a defined member of
             ' that enum.
             popup = New ToolbarPopupFrm(CType(0, ToolbarPopupFrm.PopupState), Me)
-            DropDownPopupSecond.ShowPopup(Me, popup)
+            Btn_Filter.ShowPopup(Me, popup)
         End If
 
     End Sub
@@ -277,41 +277,41 @@ Partial Public NotInheritable Class GrdFrm
     ''' Reopens the gate that ShowPopupMode0 closed. Any of the three re-enable handlers opens it
     ''' for all modes.
     ''' </summary>
-    Private Sub ReenablePopupAfterMode0(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ReenablePopupAfterMode0(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Filter.PopupClosed
 
         _undoEnabledFlag = True
 
     End Sub
 
-    Private Sub ShowPopupMode1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ShowPopupMode1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_GroupBy.GetWindowReady
 
         If _undoEnabledFlag Then
             _undoEnabledFlag = False
             Dim popup As ToolbarPopupFrm
             popup = New ToolbarPopupFrm(CType(1, ToolbarPopupFrm.PopupState), Me)
-            DropDownPopupMain.ShowPopup(Me, popup)
+            Btn_GroupBy.ShowPopup(Me, popup)
         End If
 
     End Sub
 
-    Private Sub ReenablePopupAfterMode1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ReenablePopupAfterMode1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_GroupBy.PopupClosed
 
         _undoEnabledFlag = True
 
     End Sub
 
-    Private Sub ShowPopupMode3(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ShowPopupMode3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Transformation.GetWindowReady
 
         If _undoEnabledFlag Then
             _undoEnabledFlag = False
             Dim popup As ToolbarPopupFrm
             popup = New ToolbarPopupFrm(CType(3, ToolbarPopupFrm.PopupState), Me)
-            TransformationButton.ShowPopup(Me, popup)
+            Btn_Transformation.ShowPopup(Me, popup)
         End If
 
     End Sub
 
-    Private Sub ReenablePopupAfterMode3(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ReenablePopupAfterMode3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Transformation.PopupClosed
 
         _undoEnabledFlag = True
 

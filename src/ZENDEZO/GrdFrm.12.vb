@@ -218,7 +218,7 @@ Partial Public NotInheritable Class GrdFrm
         FormatInfo.FormatString = "###"
 
     End Sub
-    Private Sub OnSpreadDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnSpreadDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PreviewSpread.MouseDown
         If e.Clicks = 2 And e.Button = MouseButtons.Left Then
             Dim HitTestInformation As HitTestInformation = PreviewSpread.HitTest(e.X, e.Y)
             If HitTestInformation.Type = CType(4, HitTestType) Then
@@ -243,7 +243,7 @@ Partial Public NotInheritable Class GrdFrm
             End If
         End If
     End Sub
-    Private Sub OnSpreadMouseUpEndResize(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnSpreadMouseUpEndResize(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PreviewSpread.MouseUp
         If _suppressEventsFlag Then
             ' Pending messages are processed before resizing is re-enabled, so the double-click's
             ' own mouse input cannot resize the column.
@@ -252,10 +252,10 @@ Partial Public NotInheritable Class GrdFrm
             _suppressEventsFlag = False
         End If
     End Sub
-    Private Sub OnEnterCell3(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EnterCellEventArgs)
+    Private Sub OnEnterCell3(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EnterCellEventArgs) Handles PreviewSpread.EnterCell
         Call UpdateStatusForSelection()
     End Sub
-    Private Sub OnFormStateLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PreviewSpread.EditModeOff
+    Private Sub OnFormStateLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PreviewSpread.GotFocus
         _analysisSession = AppEnums.AnalysisSession.None
         _activeViewKind = AppEnums.ActiveTarget.Normal
         Call UpdateStatusForSelection()
@@ -298,18 +298,18 @@ Partial Public NotInheritable Class GrdFrm
         ' This runs on every view change, whatever branch was taken above.
         AddSelectedRows(e.Column + 1, e.ColumnCount)
     End Sub
-    Private Sub OnLeftChange(ByVal sender As System.Object, ByVal e As FarPoint.Win.Spread.LeftChangeEventArgs)
+    Private Sub OnLeftChange(ByVal sender As System.Object, ByVal e As FarPoint.Win.Spread.LeftChangeEventArgs) Handles PreviewSpread.LeftChange
         ' The other two views follow PreviewSpread's horizontal scroll so their columns stay
         ' aligned.
         Call ShowColumnInView(e.ColumnViewportIndex, PreviewSpread, Spread)
         Call ShowColumnInView(e.ColumnViewportIndex, PreviewSpread, SpreadSheet)
     End Sub
-    Private Sub OnColumnViewportWidthChanged2(ByVal sender As System.Object, ByVal e As FarPoint.Win.Spread.ColumnViewportWidthChangedEventArgs)
+    Private Sub OnColumnViewportWidthChanged2(ByVal sender As System.Object, ByVal e As FarPoint.Win.Spread.ColumnViewportWidthChangedEventArgs) Handles PreviewSpread.ColumnViewportWidthChanged
         ' Viewport widths are copied to the other views for the same reason.
         Call SyncViewportColumns(e.ViewportIndex, PreviewSpread, Spread)
         Call SyncViewportColumns(e.ViewportIndex, PreviewSpread, SpreadSheet)
     End Sub
-    Private Sub OnScrollTipFetch2(ByVal sender As System.Object, ByVal e As FarPoint.Win.Spread.ScrollTipFetchEventArgs)
+    Private Sub OnScrollTipFetch2(ByVal sender As System.Object, ByVal e As FarPoint.Win.Spread.ScrollTipFetchEventArgs) Handles PreviewSpread.ScrollTipFetch
         ' Only column tips get the column label. Row tips keep their default text.
         If e.Row = -1 Then
             e.TipText = Sheet.Columns(e.Column).Label

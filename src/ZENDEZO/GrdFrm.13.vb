@@ -8,7 +8,7 @@ Partial Public NotInheritable Class GrdFrm
     ''' A begin index of -1 means a whole row or column is selected. Only plain cell blocks may be
     ''' dragged; whole rows and columns are refused.
     ''' </summary>
-    Private Sub OnDragDropBlock(ByVal eventSender As System.Object, ByVal eventArgs As FarPoint.Win.Spread.DragDropBlockEventArgs)
+    Private Sub OnDragDropBlock(ByVal eventSender As System.Object, ByVal eventArgs As FarPoint.Win.Spread.DragDropBlockEventArgs) Handles PreviewSpread.DragDropBlock
 
         If eventArgs.ColumnBegin = -1 Or eventArgs.RowBegin = -1 Then 'only allow blocks of data to be moved
             eventArgs.Cancel = True
@@ -18,7 +18,7 @@ Partial Public NotInheritable Class GrdFrm
 
     End Sub
 
-    Private Sub OnEditMenuOpening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub OnEditMenuOpening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Context_Edit.Opening
 
         'Update Undo Menu text to reflect Menu
         Context_Edit_Undo.Text = Menu_Edit_Undo.Text
@@ -45,16 +45,16 @@ Partial Public NotInheritable Class GrdFrm
         End If
 
         'Update Sheet Column name in context menu
-        MenuItem162.Text = StringTable.ReadString(421917) + CStr(Sheet.ActiveColumnIndex + 1)
+        Context_Edit_Rename.Text = StringTable.ReadString(421917) + CStr(Sheet.ActiveColumnIndex + 1)
 
         ' The strip is reused, so its defaults are reset on every opening.
-        AddCaseMenuItem.Visible = True
+        Context_Edit_Filter_Activate.Visible = True
         GetFilterMenuItem().Visible = True
         Context_Edit_CopyWithFilter.Enabled = False
         Context_Edit_CopyAllWithFilter.Enabled = False
         'Default column settings
         If _groupByDefinition.FilterActive Then
-            AddCaseMenuItem.Checked = True
+            Context_Edit_Filter_Activate.Checked = True
             GetFilterMenuItem().Enabled = True
 
             ' Copying with the filter is offered only while a filter is active and no analysis
@@ -65,7 +65,7 @@ Partial Public NotInheritable Class GrdFrm
             End If
 
         Else
-            AddCaseMenuItem.Checked = False
+            Context_Edit_Filter_Activate.Checked = False
             GetFilterMenuItem().Enabled = False
         End If
 
@@ -76,7 +76,7 @@ Partial Public NotInheritable Class GrdFrm
             GetFilterMenuItem().Checked = False
         End If
 
-        Zephyr.Checked = _groupBy.GroupByON
+        Context_Edit_GroupBy_Activate.Checked = _groupBy.GroupByON
 
         'Change Delete/Insert to Row/Column form
         UpdateInsertDeleteItems(Context_Edit_Delete, Context_Edit_Insert)
@@ -120,7 +120,7 @@ Partial Public NotInheritable Class GrdFrm
 
     End Sub
 
-    Private Sub OnFormInitialize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Spread.EditModeOff
+    Private Sub OnFormInitialize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Spread.GotFocus
         _analysisSession = AppEnums.AnalysisSession.Warning
         _activeViewKind = AppEnums.ActiveTarget.Pressed
         UpdateStatusForSelection()
@@ -222,7 +222,7 @@ Partial Public NotInheritable Class GrdFrm
         End If
     End Sub
 
-    Private Sub OnColumnViewportWidthChanged(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.ColumnViewportWidthChangedEventArgs)
+    Private Sub OnColumnViewportWidthChanged(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.ColumnViewportWidthChangedEventArgs) Handles Spread.ColumnViewportWidthChanged
         SyncViewportColumns(e.ViewportIndex, Spread, PreviewSpread)
 
         Dim SheetSpread As FarPoint.Win.Spread.FpSpread = GetSpreadSheet()
@@ -232,7 +232,7 @@ Partial Public NotInheritable Class GrdFrm
 
     End Sub
 
-    Private Sub OnViewportLeftChanged(ByVal eventSender As System.Object, ByVal eventArgs As FarPoint.Win.Spread.LeftChangeEventArgs)
+    Private Sub OnViewportLeftChanged(ByVal eventSender As System.Object, ByVal eventArgs As FarPoint.Win.Spread.LeftChangeEventArgs) Handles Spread.LeftChange
 
         ShowColumnInView(eventArgs.ColumnViewportIndex, Spread, PreviewSpread)
 
@@ -242,7 +242,7 @@ Partial Public NotInheritable Class GrdFrm
 
     End Sub
 
-    Private Sub OnEnterCell2(ByVal eventSender As System.Object, ByVal eventArgs As FarPoint.Win.Spread.EnterCellEventArgs)
+    Private Sub OnEnterCell2(ByVal eventSender As System.Object, ByVal eventArgs As FarPoint.Win.Spread.EnterCellEventArgs) Handles Spread.EnterCell
         UpdateStatusForSelection()
     End Sub
 
@@ -250,7 +250,7 @@ Partial Public NotInheritable Class GrdFrm
     ''' This handler is removed again in OnEditEnded. Both are needed so the editor never holds it
     ''' twice.
     ''' </summary>
-    Private Sub OnEditStarted(sender As Object, e As EventArgs)
+    Private Sub OnEditStarted(sender As Object, e As EventArgs) Handles Spread.EditModeOn
         'Turn on mouse down for cells- redirect to context menu
 
         AddHandler Spread.EditingControl.MouseDown, AddressOf OnEditorMouseDown
@@ -273,7 +273,7 @@ Partial Public NotInheritable Class GrdFrm
         _analysisSession = AppEnums.AnalysisSession.Fatal
         FormatParser.SetArrowKeyHandling(Spread, _cellValue)
     End Sub
-    Private Sub OnEditEnded(sender As Object, e As EventArgs)
+    Private Sub OnEditEnded(sender As Object, e As EventArgs) Handles Spread.EditModeOff
 
         RemoveHandler Spread.EditingControl.MouseDown, AddressOf OnEditorMouseDown
 
@@ -310,7 +310,7 @@ Partial Public NotInheritable Class GrdFrm
     ''' In split mode the sheets are transposed, so row tips come from Sheet column labels. Row -1
     ''' asks for a column label.
     ''' </summary>
-    Private Sub OnScrollTipFetch(ByVal eventSender As System.Object, ByVal eventArgs As FarPoint.Win.Spread.ScrollTipFetchEventArgs)
+    Private Sub OnScrollTipFetch(ByVal eventSender As System.Object, ByVal eventArgs As FarPoint.Win.Spread.ScrollTipFetchEventArgs) Handles Spread.ScrollTipFetch
         If SplitMode = AppEnums.DataStore.Disabled Then
             If eventArgs.Row = -1 Then 'Top row giving column label
                 eventArgs.TipText = Sheet.Columns.Item(eventArgs.Column).Label
@@ -359,14 +359,14 @@ Partial Public NotInheritable Class GrdFrm
 
     End Sub
 
-    Private Sub OnSplitterMoved(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.SplitterEventArgs)
+    Private Sub OnSplitterMoved(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.SplitterEventArgs) Handles SplitContainer1.SplitterMoved
         ' Clamps only once the form has loaded.
         If GrdFrmLoadedFlag Then  'Fires early
             ClampSplitterDistance()
         End If
     End Sub
 
-    Private Sub OnVarInfoMenuOpening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub OnVarInfoMenuOpening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Context_EditVI.Opening
 
         'Update menu text to context strip
         Context_EditVI_Undo.Text = Menu_Edit_Undo.Text
@@ -394,7 +394,7 @@ Partial Public NotInheritable Class GrdFrm
             ActCol = GetSheetView2().ActiveColumnIndex
         End If
 
-        MenuItem153.Text = StringTable.ReadString(421917) + CStr(DataColumnNum)
+        Context_EditVI_Rename.Text = StringTable.ReadString(421917) + CStr(DataColumnNum)
         ' Information rows 0 to 9 each have their own label. Row 0 and anything past 9 hide the
         ' item, and past 9 its separator is hidden too.
         Select Case ActCol
@@ -448,7 +448,7 @@ Partial Public NotInheritable Class GrdFrm
 
     End Sub
 
-    Private Sub OnHighlightEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnHighlightEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HoverButtonSecondary.MouseEnter
 
         GetPanelCurved().BackColor = _gridBackColor
 
@@ -457,7 +457,7 @@ Partial Public NotInheritable Class GrdFrm
 
     End Sub
 
-    Private Sub OnHighlightLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnHighlightLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HoverButtonSecondary.MouseLeave
 
         GetPanelCurved().BackColor = _gridColor
 
@@ -465,7 +465,7 @@ Partial Public NotInheritable Class GrdFrm
 
     End Sub
 
-    Private Sub OnLeftMouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub OnLeftMouseUp(sender As Object, e As MouseEventArgs) Handles HoverButtonSecondary.MouseUp
         ' Only the left button triggers the menu item.
         If e.Button = MouseButtons.Left Then
             GetMenuItemThree().PerformClick()
@@ -473,7 +473,7 @@ Partial Public NotInheritable Class GrdFrm
 
     End Sub
 
-    Private Sub OnButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickButtonOrange.Click
         GetMenuItemFour().PerformClick()
     End Sub
 End Class

@@ -11,7 +11,7 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class GrdFrm
     Inherits System.Windows.Forms.Form
 
-    Private Sub FocusSpreadAndClickButton(sender As Object, e As EventArgs)
+    Private Sub FocusSpreadAndClickButton(sender As Object, e As EventArgs) Handles Btn_EditVI.Click
         ' Spread gets focus before the menu item is clicked, so the menu action runs with the grid
         ' focused.
         Dim focused As Boolean = Me.Spread.Focus()
@@ -316,7 +316,7 @@ Partial Public NotInheritable Class GrdFrm
         'keep consistency		
     End Sub
 
-    Private Sub OnColumnWidthChanged(sender As Object, e As FarPoint.Win.Spread.ColumnWidthChangedEventArgs)
+    Private Sub OnColumnWidthChanged(sender As Object, e As FarPoint.Win.Spread.ColumnWidthChangedEventArgs) Handles SpreadSheet.ColumnWidthChanged
         ' The snapshot is taken of the current sheet view at _anchorPosition and handed to the
         ' undo manager, so the width change can be undone.
         Dim command As New ColumnWidthSnapshot(Me.GetSheetView(), Me._anchorPosition)
@@ -325,7 +325,7 @@ Partial Public NotInheritable Class GrdFrm
     End Sub
 
     '''<summary>Resets the session and the active view kind and refreshes the selection state.</summary>
-    Private Sub ResetSelectionDefaults(sender As Object, e As EventArgs)
+    Private Sub ResetSelectionDefaults(sender As Object, e As EventArgs) Handles SpreadSheet.GotFocus
         ' Both values are reset before the status and focus renderers are updated, so those calls
         ' see the reset state.
         Me._analysisSession = _
@@ -337,7 +337,7 @@ Partial Public NotInheritable Class GrdFrm
 
 
     '''<summary>Keeps the viewport widths of the linked spreadsheets in step.</summary> 
-    Private Sub OnColumnViewportWidthChanged3(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.ColumnViewportWidthChangedEventArgs)
+    Private Sub OnColumnViewportWidthChanged3(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.ColumnViewportWidthChangedEventArgs) Handles SpreadSheet.ColumnViewportWidthChanged
         Dim wd As FarPoint.Win.Spread.FpSpread = Me.GetSpreadSheet()
         Dim i_cyv_b As FarPoint.Win.Spread.FpSpread = Me.PreviewSpread
         ' The change is first copied to PreviewSpread and then to Spread. The references are read
@@ -354,7 +354,7 @@ Partial Public NotInheritable Class GrdFrm
     End Sub
 
     '''<summary>Keeps the left columns of the linked spreadsheets in step.</summary> 
-    Private Sub OnLeftChanged(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.LeftChangeEventArgs)
+    Private Sub OnLeftChanged(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.LeftChangeEventArgs) Handles SpreadSheet.LeftChange
         Dim wd As FarPoint.Win.Spread.FpSpread = Me.GetSpreadSheet()
         Dim i_gx_b As FarPoint.Win.Spread.FpSpread = Me.PreviewSpread
         ' Uses the same two-pass order as the viewport width handler: first PreviewSpread, then
@@ -371,43 +371,43 @@ Partial Public NotInheritable Class GrdFrm
         Me.SetSpreadSheet(wd)
     End Sub
 
-    Private Sub OnEnterCell(sender As Object, e As FarPoint.Win.Spread.EnterCellEventArgs)
+    Private Sub OnEnterCell(sender As Object, e As FarPoint.Win.Spread.EnterCellEventArgs) Handles SpreadSheet.EnterCell
         ' The status is refreshed every time a new cell is entered.
         Me.UpdateStatusForSelection()
     End Sub
 
     '''<summary>Highlights the first panel.</summary> 
-    Private Sub SetButtonHighlightOn(sender As Object, e As EventArgs)
+    Private Sub SetButtonHighlightOn(sender As Object, e As EventArgs) Handles ActionButton.MouseEnter
         Me.GetCurvedPanel().BackColor = Me._gridBackColor
         Me.GetCurvedPanel().Refresh()
     End Sub
 
     '''<summary>Removes the highlight from the first panel.</summary> 
-    Private Sub SetButtonHighlightOff(sender As Object, e As EventArgs)
+    Private Sub SetButtonHighlightOff(sender As Object, e As EventArgs) Handles ActionButton.MouseLeave
         Me.GetCurvedPanel().BackColor = Me._gridColor
         Me.GetCurvedPanel().Refresh()
     End Sub
 
     '''<summary>Highlights the second panel.</summary> 
-    Private Sub SetOtherButtonHighlightOn(sender As Object, e As EventArgs)
+    Private Sub SetOtherButtonHighlightOn(sender As Object, e As EventArgs) Handles SecondaryButton.MouseEnter
         Me.GetCurvedPanel2().BackColor = Me._gridBackColor
         Me.GetCurvedPanel2().Refresh()
     End Sub
 
     '''<summary>Removes the highlight from the second panel.</summary> 
-    Private Sub SetOtherButtonHighlightOff(sender As Object, e As EventArgs)
+    Private Sub SetOtherButtonHighlightOff(sender As Object, e As EventArgs) Handles SecondaryButton.MouseLeave
         Me.GetCurvedPanel2().BackColor = Me._gridColor
         Me.GetCurvedPanel2().Refresh()
     End Sub
 
-    Private Sub OnMouseClickPerformClick(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnMouseClickPerformClick(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles ActionButton.MouseClick, SecondaryButton.MouseClick
         ' Only left clicks trigger the menu item. Other buttons are ignored.
         If e.Button = System.Windows.Forms.MouseButtons.Left Then
             Me.GetMenuItem23().PerformClick()
         End If
     End Sub
 
-    Private Sub ShowDescStatOptions(sender As Object, e As EventArgs)
+    Private Sub ShowDescStatOptions(sender As Object, e As EventArgs) Handles OrangeButton.Click
         ' The dialog edits a clone, so Cancel leaves LookupData untouched. On OK, only the fields
         ' that differ are copied back and saved.
         Dim options As ProcDataHelpers.AnalysisOptions = _

@@ -13,7 +13,7 @@ Partial Public NotInheritable Class GrdFrm
 
 
 
-	Private Sub HandleSplitterMoved(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.SplitterEventArgs)
+	Private Sub HandleSplitterMoved(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.SplitterEventArgs) Handles SC_FPSDS.SplitterMoved
 
 		If GrdFrmLoadedFlag = True Then
 			AdjustSplitterDistance()
@@ -21,19 +21,19 @@ Partial Public NotInheritable Class GrdFrm
 
 	End Sub
 
-	Private Sub UseDefaultForeColor(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub UseDefaultForeColor(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles OrangeButton.MouseLeave
 
 		GetOrangeButton().ForeColor = SystemColors.ControlText
 
 	End Sub
 
-	Private Sub UseWhiteForeColor(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub UseWhiteForeColor(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles OrangeButton.MouseEnter
 
 		GetOrangeButton().ForeColor = Color.White
 
 	End Sub
 
-	Private Sub SyncUndoMenuItems(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs)
+	Private Sub SyncUndoMenuItems(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles Context_FPSDS.Opening
 
 		' When a context menu opens, it takes its undo text and enabled state from the main menu
 		' so they match.

@@ -10,7 +10,7 @@ Partial Public NotInheritable Class GrdFrm
     ''' _secondaryPosition for the sheet from GetSheetView2 and to _anchorPosition for every other
     ''' sheet. Each call replaces the previous record for that sheet.
     ''' </summary>
-    Private Sub OnColumnWidthChanging(sender As Object, e As ColumnWidthChangingEventArgs)
+    Private Sub OnColumnWidthChanging(sender As Object, e As ColumnWidthChangingEventArgs) Handles PreviewSpread.ColumnWidthChanging, Spread.ColumnWidthChanging, SpreadSheet.ColumnWidthChanging
         Dim g As Integer
         Dim info As Reporting.Values.CellLocation
         ' Index holds the new width from the event, and Count holds the number of column blocks

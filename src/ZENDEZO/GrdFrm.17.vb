@@ -286,7 +286,7 @@ Partial Public NotInheritable Class GrdFrm
 
 #Region "Formula Panel"
 
-	Private Sub SyncEditorText(sender As Object, e As System.EventArgs)
+	Private Sub SyncEditorText(sender As Object, e As System.EventArgs) Handles EditorTextBox.TextChanged
 
 		' The text is mirrored only while the editor has focus, so text set by code is not written
 		' back into the cell.
@@ -303,11 +303,11 @@ Partial Public NotInheritable Class GrdFrm
 
 	End Sub
 
-	Private Sub ResetCollapseState(sender As Object, e As System.EventArgs)
+	Private Sub ResetCollapseState(sender As Object, e As System.EventArgs) Handles EditorTextBox.GotFocus
 		_analysisSession = AppEnums.AnalysisSession.Minor
 	End Sub
 
-	Private Sub CommitFormulaEdit(sender As Object, e As System.EventArgs)
+	Private Sub CommitFormulaEdit(sender As Object, e As System.EventArgs) Handles EditorTextBox.Leave
 
 		' Nothing is recorded when the text still matches the cached value, so an unchanged edit
 		' adds no undo step.
@@ -358,7 +358,7 @@ Partial Public NotInheritable Class GrdFrm
 
 	End Sub
 
-	Private Sub OnCollapseButtonMouseUp(sender As Object, e As MouseEventArgs)
+	Private Sub OnCollapseButtonMouseUp(sender As Object, e As MouseEventArgs) Handles HoverButtonPrimary.MouseUp
 		If (e.Button = MouseButtons.Left) Then
 			GetMenuItem15().PerformClick()
 		End If
@@ -394,15 +394,15 @@ Partial Public NotInheritable Class GrdFrm
 
 	End Sub
 
-	Private Sub HighlightOnEnter(sender As Object, e As System.EventArgs)
+	Private Sub HighlightOnEnter(sender As Object, e As System.EventArgs) Handles HoverButtonPrimary.MouseEnter
 		PanelCurvedAlt.BackColor = Color.LightGray
 	End Sub
 
-	Private Sub RestoreBackColorOnLeave(sender As Object, e As System.EventArgs)
+	Private Sub RestoreBackColorOnLeave(sender As Object, e As System.EventArgs) Handles HoverButtonPrimary.MouseLeave
 		PanelCurvedAlt.BackColor = Color.FromArgb(235, 235, 235)
 	End Sub
 
-	Private Sub UpdatePanelVisibility(sender As Object, e As System.ComponentModel.CancelEventArgs)
+	Private Sub UpdatePanelVisibility(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Context_FormulaBox.Opening
 
 		Select Case _analysisSession
 			Case AppEnums.AnalysisSession.Minor

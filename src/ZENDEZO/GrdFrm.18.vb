@@ -5,7 +5,7 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class GrdFrm
 	Inherits System.Windows.Forms.Form
 	
-    Private Sub HandleSplitterMoved2(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs)
+    Private Sub HandleSplitterMoved2(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs) Handles MainSplitter.SplitterMoved
         ' Splitter moves before the form has loaded, or while SetRecalcState holds the flag down,
         ' are ignored.
         If Not GrdFrmLoadedFlag Then

@@ -277,7 +277,7 @@ Partial Public NotInheritable Class GrdFrm
     End Sub
 
 #Region " Variable Explorer Button Procedures"
-    Private Sub HandleZoomChanged(sender As Object, e As ZoomEventArgs)
+    Private Sub HandleZoomChanged(sender As Object, e As ZoomEventArgs) Handles PreviewSpread.UserZooming
         ' Sets a floor of 40%. A request for 0.3 is applied as 40%.
         If e.NewZoomFactor < 0.4! Then e.NewZoomFactor = 0.4!
         ' An unchanged factor is not applied again.
@@ -288,15 +288,15 @@ Partial Public NotInheritable Class GrdFrm
         SyncZoomFromView()
     End Sub
 
-    Private Sub HandleZoomPlusEnter(sender As Object, e As EventArgs)
+    Private Sub HandleZoomPlusEnter(sender As Object, e As EventArgs) Handles ActionButtonPrimary.MouseEnter
         GetActionButtonPrimary.BackgroundImage = ImageFactory.ScaleImage(ImageResources.Zoom_Plus_Gold, 1, True)
     End Sub
 
-    Private Sub HandleZoomPlusLeave(sender As Object, e As EventArgs)
+    Private Sub HandleZoomPlusLeave(sender As Object, e As EventArgs) Handles ActionButtonPrimary.MouseLeave
         GetActionButtonPrimary.BackgroundImage = ImageFactory.ScaleImage(ImageResources.Zoom_Plus_White, 1, True)
     End Sub
 
-    Private Sub HandleZoomPlusUp(sender As Object, e As EventArgs)
+    Private Sub HandleZoomPlusUp(sender As Object, e As EventArgs) Handles ActionButtonPrimary.MouseUp
         ' The gold image is restored rather than white, because the pointer is still over the
         ' button on release.
         GetActionButtonPrimary.BackgroundImage = ImageFactory.ScaleImage(ImageResources.Zoom_Plus_Gold, 1, True)
@@ -304,7 +304,7 @@ Partial Public NotInheritable Class GrdFrm
         _timingActiveFlag = False
     End Sub
 
-    Private Sub HandleZoomPlusDown(sender As Object, e As EventArgs)
+    Private Sub HandleZoomPlusDown(sender As Object, e As EventArgs) Handles ActionButtonPrimary.MouseDown
         _timingActiveFlag = True
         GetActionButtonPrimary.BackgroundImage = ImageFactory.ScaleImage(ImageResources.Zoom_Plus_Red, 1, True)
 
@@ -427,11 +427,11 @@ Partial Public NotInheritable Class GrdFrm
         End While
     End Sub
 
-    Private Sub HandleZoomMinusEnter(sender As Object, e As EventArgs)
+    Private Sub HandleZoomMinusEnter(sender As Object, e As EventArgs) Handles ActionButtonSecondary.MouseEnter
         GetActionButtonSecondary.BackgroundImage = ImageFactory.ScaleImage(ImageResources.Zoom_Minus_Gold, 1, True)
     End Sub
 
-    Private Sub HandleZoomMinusLeave(sender As Object, e As EventArgs)
+    Private Sub HandleZoomMinusLeave(sender As Object, e As EventArgs) Handles ActionButtonSecondary.MouseLeave
         GetActionButtonSecondary.BackgroundImage = ImageFactory.ScaleImage(ImageResources.Zoom_Minus_White, 1, True)
     End Sub
 #End Region

@@ -15,7 +15,7 @@ Partial Public NotInheritable Class GrdFrm
 
 #Region " OlGrid Zoom Control "
 
-    Private Sub ZoomMinusReleased(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub ZoomMinusReleased(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ActionButtonSecondary.MouseUp
         GetActionButtonSecondary().BackgroundImage = ImageFactory.GetBitmap(ImageResources.Zoom_Minus_Gold, 1.0, True)
 
         _loadStopwatch.Stop()
@@ -23,7 +23,7 @@ Partial Public NotInheritable Class GrdFrm
 
     End Sub
 
-    Private Sub ZoomMinusPressed(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub ZoomMinusPressed(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ActionButtonSecondary.MouseDown
         _timingActiveFlag = True
         GetActionButtonSecondary().BackgroundImage = ImageFactory.GetBitmap(ImageResources.Zoom_Minus_Red, 1.0, True)
 
@@ -132,7 +132,7 @@ Partial Public NotInheritable Class GrdFrm
 
     End Sub
 
-    Private Sub RefreshZoomText(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub RefreshZoomText(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles zoomTrackBar.Scroll
         Dim CurrentZoom As Integer
         If GetZoomTrackBar().Value <= 1000 Then
             CurrentZoom = CInt(GetZoomTrackBar().Value / 10)
@@ -146,19 +146,19 @@ Partial Public NotInheritable Class GrdFrm
 
     End Sub
 
-    Private Sub OnZoomKeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub OnZoomKeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles zoomPercentComboBox.KeyPress
         If eventArgs.KeyChar = Chr(13) Then
             ApplyZoomText()
         End If
     End Sub
 
-    Private Sub OnZoomComboLeave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OnZoomComboLeave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles zoomPercentComboBox.Leave
         If GetComboBoxMain().Focused Then ' make sure we are getting the focus lost, not the external app that got a window click
             ApplyZoomText()
         End If
     End Sub
 
-    Private Sub OnZoomApplyClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OnZoomApplyClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles zoomPercentComboBox.SelectionChangeCommitted
         ApplyZoomText()
     End Sub
 
@@ -308,7 +308,7 @@ Partial Public NotInheritable Class GrdFrm
     ''' Runs on the BackgroundWorker thread. Cancellation is seen only after the load finishes, and
     ''' HandleRecoveryCommand runs only when not cancelled.
     ''' </summary>
-    Private Sub AutoRecoverWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub AutoRecoverWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles Worker1.DoWork
 
         ProcDataHelpers.LoadWorkbook(GlobalSettings.CurrentFileInfoType.AutoRecoverFileName, Me, False, False)
 
@@ -321,7 +321,7 @@ Partial Public NotInheritable Class GrdFrm
 
     End Sub
 
-    Private Sub OnAutoRecoverCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub OnAutoRecoverCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles Worker1.RunWorkerCompleted
         If GrdFrmLoadedFlag Then
             ProcDataHelpers.SetStatusMessage("", False, False)
         End If
@@ -330,7 +330,7 @@ Partial Public NotInheritable Class GrdFrm
 
     End Sub
 
-    Private Sub OnAutoRecoverTick(sender As Object, e As System.EventArgs)
+    Private Sub OnAutoRecoverTick(sender As Object, e As System.EventArgs) Handles AutoSaveTimer.Tick
 
         ' ShowGridLines acts as a request flag. StartAutoRecover clears it, so each request starts
         ' at most one run.

@@ -25,7 +25,7 @@ Partial Public NotInheritable Class GrdFrm
 				' Only items anchored exactly Top|Right are toggled. They are hidden when the
 				' second popup reaches within 10 twips of their left edge.
 				If item.Anchor = (AnchorStyles.Top Or AnchorStyles.Right) Then
-					If DropDownPopupSecond.Right > (item.Left - ImageFactory.DisplayTwips(10)) Then
+					If Btn_Filter.Right > (item.Left - ImageFactory.DisplayTwips(10)) Then
 						item.Visible = False
 					Else
 						item.Visible = True

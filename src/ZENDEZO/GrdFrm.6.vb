@@ -227,7 +227,7 @@ Partial Public NotInheritable Class GrdFrm
     ''' these nine, such as 0.9, or one that differs only by rounding, leaves every zoom item
     ''' unchecked.
     ''' </summary>
-    Private Sub UpdateZoomMenuChecks(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub UpdateZoomMenuChecks(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_View_Zoom.DropDownOpening
         Menu_View_Zoom_40.Checked = PreviewSpread.ZoomFactor = 0.4F
         Menu_View_Zoom_50.Checked = PreviewSpread.ZoomFactor = 0.5F
         Menu_View_Zoom_75.Checked = PreviewSpread.ZoomFactor = 0.75F

@@ -46,13 +46,13 @@ Partial Public NotInheritable Class GrdFrm
             Dim response As System.Windows.Forms.DialogResult
             response = VLFrm.ShowDialog()
             VLFrm.Dispose()
-        ElseIf Name = NoteMenuItem.Name Then
+        ElseIf Name = Menu_Data_VariableInfo_GroupOrder.Name Then
             Dim response As System.Windows.Forms.DialogResult
             response = AppHost.ActiveDataFactory.GetNoteForm().ShowDialog()
         ElseIf Name = Menu_Data_VariableInfo_Transformation.Name Then
             ' Unlike the Transformations menu entries, this passes the active column instead of 0.
             EditTransform(ProcDataHelpers.GetActiveColumnNumber(), 0)
-        ElseIf Name = EditNoteMenuItem.Name Then
+        ElseIf Name = Menu_Data_VariableInfo_Note.Name Then
             AppHost.ActiveDataFactory.GetDatabase().EditVarInfoNote()
 		ElseIf Name = Menu_Data_VariableInfo_GroupBy.Name Then
 			Call RunGroupBySubCommand(5, CType(Me, System.Windows.Forms.Form))
@@ -102,7 +102,7 @@ Partial Public NotInheritable Class GrdFrm
 		End If
 	End Sub
 	
-	Private Sub UpdateMenuText(ByVal sender As System.Object, ByVal e As EventArgs)
+	Private Sub UpdateMenuText(ByVal sender As System.Object, ByVal e As EventArgs) Handles Menu_Data.DropDownOpening
 		Dim VC As Integer
 		VC = ProcDataHelpers.GetActiveColumnNumber()
         ' The captions embed the active column number. With column 3 active, this reads string
@@ -129,18 +129,18 @@ Partial Public NotInheritable Class GrdFrm
         Select Case Name
             Case Menu_Help_SpreadsheetHelp.Name
                 Call HelpLauncher.OpenHelpTopic(StringTable.ReadString(419503), 0)
-            Case MenuItem113.Name
+            Case Menu_Help_MoreHelp_Import.Name
                 Call HelpLauncher.OpenHelpTopic(StringTable.ReadString(419520), 0)
-            Case MenuItem12.Name
+            Case Menu_Help_MoreHelp_Export.Name
                 Call HelpLauncher.OpenHelpTopic(StringTable.ReadString(419537), 0)
-            Case MenuItem133.Name
+            Case Menu_Help_MoreHelp_Transformations.Name
                 Call HelpLauncher.OpenHelpTopic(StringTable.ReadString(419554), 0)
-            Case MenuItem14.Name
+            Case Menu_Help_MoreHelp_Filters.Name
                 Call HelpLauncher.OpenHelpTopic(StringTable.ReadString(397325), 0)
         End Select
     End Sub
 
-    Private Sub ValidateRowNumber(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ValidateRowNumber(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClickMenuItem.Click
         ' In VB a string compared with Nothing is treated as empty, so blank or whitespace-only
         ' text stops here.
         If Trim(GetTextBox().Text) = Nothing Then Exit Sub

@@ -81,7 +81,7 @@ Private Sub OnContextMenuItemClick(ByVal eventSender As System.Object, ByVal eve
                 Menu_Edit_Replace.PerformClick()
             ' Several context items all open the variable name dialog; no item here opens any
             ' other variable-info field.
-            Case MenuItem162.Name, MenuItem153.Name, Context_FPSDS_Rename.Name
+            Case Context_Edit_Rename.Name, Context_EditVI_Rename.Name, Context_FPSDS_Rename.Name
                 Menu_Data_VariableInfo_Name.PerformClick()
             Case Context_Edit_VarInfo_Name.Name
                 Menu_Data_VariableInfo_Name.PerformClick()
@@ -99,10 +99,10 @@ Private Sub OnContextMenuItemClick(ByVal eventSender As System.Object, ByVal eve
                 Menu_Data_VariableInfo_Transformation.PerformClick()
             Case Context_Edit_VarInfo_Note.Name
                 Menu_Data_VariableInfo_Note.PerformClick()
-            Case Sable.Name
+            Case Context_Edit_VarInfo_GroupBy.Name
                 Menu_Data_VariableInfo_GroupBy.PerformClick()
-            Case MenuItem142.Name
-                VariableInfoItem9.PerformClick()
+            Case Context_Edit_VarInfo_Filter.Name
+                Menu_Data_VariableInfo_Filter.PerformClick()
             Case GetMenuItemSlot14().Name
                 ' With SplitMode Disabled the variable-info fields run down the rows of the
                 ' preview sheet. Otherwise they run across the columns of the second sheet view.
@@ -134,7 +134,7 @@ Private Sub OnContextMenuItemClick(ByVal eventSender As System.Object, ByVal eve
                     Case 8
                         Menu_Data_VariableInfo_GroupBy.PerformClick()
                     Case 9
-                        VariableInfoItem9.PerformClick()
+                        Menu_Data_VariableInfo_Filter.PerformClick()
                     Case 10
                         FilterSubs(6, Me)
                     ' Unmatched indexes are ignored on purpose, so clicking outside the field
@@ -143,30 +143,30 @@ Private Sub OnContextMenuItemClick(ByVal eventSender As System.Object, ByVal eve
                 End Select
             Case Context_Edit_Font.Name
                 Menu_Data_Font.PerformClick()
-            Case ContextItem1.Name
-                MenuTarget1.PerformClick()
-            Case ContextItem2.Name, GetMenuItemPrimary().Name
-                MenuTarget2.PerformClick()
-            Case ContextItem3.Name, GetMenuItemSecondary().Name
-                MenuTarget3.PerformClick()
-            Case Yarrow.Name
+            Case Context_Edit_Filter_Edit.Name
+                Menu_Data_Filter_Edit.PerformClick()
+            Case Context_Edit_Filter_Activate.Name, GetMenuItemPrimary().Name
+                Menu_Data_Filter_Activate.PerformClick()
+            Case Context_Edit_Filter_HideRows.Name, GetMenuItemSecondary().Name
+                Menu_Data_Filter_HideRows.PerformClick()
+            Case Context_Edit_GroupBy_Edit.Name
                 Menu_Data_GroupBy_Edit.PerformClick()
-            Case Zephyr.Name, GetAmber().Name
+            Case Context_Edit_GroupBy_Activate.Name, GetAmber().Name
                 Menu_Data_GroupBy_Activate.PerformClick()
             Case Context_Edit_Transformations_Edit.Name
                 Menu_Data_Transformations_Edit.PerformClick()
             Case Context_Edit_Transformations_IfThenEdit.Name
                 Menu_Data_Transformations_IfThenEdit.PerformClick()
-            Case ContextItem4.Name
-                MenuTarget4.PerformClick()
-            Case ContextItem5.Name
-                MenuTarget5.PerformClick()
+            Case Context_Edit_Transformations_RecodeEdit.Name
+                Menu_Data_Transformations_RecodeEdit.PerformClick()
+            Case Context_Edit_Transformations_Autorecalc.Name
+                Menu_Data_Transformations_AutoRecalc.PerformClick()
             Case Context_Edit_Transformations_RecalcAll.Name
                 Menu_Data_Transformations_RecalcAll.PerformClick()
             Case GetMenuItemSlot16().Name
-                MenuTarget6.PerformClick()
-            Case ContextItem7.Name
-                MenuTarget7.PerformClick()
+                Menu_Data_ValueLabels_ListManager.PerformClick()
+            Case Context_Edit_AddRowsCols.Name
+                Menu_Edit_AddRowsCols.PerformClick()
             Case Context_Edit_Insert.Name, Context_EditVI_Insert.Name, Context_FPSDS_Insert.Name
                 Menu_Edit_Insert.PerformClick()
             Case Context_Edit_Delete.Name, Context_EditVI_Delete.Name, Context_FPSDS_Delete.Name
@@ -185,11 +185,11 @@ Private Sub OnContextMenuItemClick(ByVal eventSender As System.Object, ByVal eve
                 Menu_Edit_ConditionalSearch.PerformClick()
             Case Context_Edit_DataEntrySearch.Name
                 Menu_Data_DataEntrySearch.PerformClick()
-            Case MenuItemE.Name
+            Case Context_FPSDS_HideTable.Name
                 GetMenuItem23().PerformClick()
-            Case MenuItemC.Name
+            Case Context_EditVI_HideTable.Name
                 GetMenuItemThree().PerformClick()
-            Case MenuItemD.Name, MenuItemF.Name
+            Case Context_FPSDS_ChooseStatistics.Name, Context_FPSDS_Format.Name
                 ' Throws InvalidCastException if GetOrangeButton returns anything other than a
                 ' Button.
                 CType(GetOrangeButton(), System.Windows.Forms.Button).PerformClick()

@@ -434,16 +434,16 @@ Partial Public NotInheritable Class GrdFrm
         Return panel13
     End Function
     Friend Function GetPanelMain() As RenlevoControls.PanelNC
-        Return PanelMain
+        Return Panel_UpgradeAd
     End Function
     Friend Function GetVelvet() As System.Windows.Forms.ToolStripMenuItem
         Return Menu_Data_GroupBy_Activate
     End Function
     Friend Function GetDropDownPopupMain() As RenlevoControls.DropDownButtonOrangeCustomPopup
-        Return DropDownPopupMain
+        Return Btn_GroupBy
     End Function
     Friend Function GetDropDownPopupSecond() As RenlevoControls.DropDownButtonOrangeCustomPopup
-        Return DropDownPopupSecond
+        Return Btn_Filter
     End Function
     ''' <summary>The upgrade-advert button.</summary>
     Friend Function GetButtonNCPrimary() As RenlevoControls.ButtonNC

@@ -107,7 +107,7 @@ Partial Public NotInheritable Class GrdFrm
                                 _recentFileMenuItems(Cnt).Text &= " [R/O]"
                             End If
                         End If
-                        MenuItem173.Visible = True
+                        Menu_File_Recent.Visible = True
                         _favoritesMenuItems(Cnt).Text = menuCaption
                         _favoritesMenuItems(Cnt).Visible = True
                         _favoritesMenuItems(Cnt).Tag = Ignore & "; " & Ext
@@ -301,7 +301,7 @@ Partial Public NotInheritable Class GrdFrm
                                         End If
                                     End If
 
-                                    MenuItem173.Visible = True
+                                    Menu_File_Recent.Visible = True
                                     _favoritesMenuItems(Cnt).Text = menuCaption
                                     _favoritesMenuItems(Cnt).Visible = True
                                     _favoritesMenuItems(Cnt).Tag = .Suffix & "; " & .MaxWidth

@@ -61,17 +61,6 @@ Partial Class GrdFrm
     Public WithEvents Menu_Window_OutputSaved1 As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents Menu_Window_OutputSaved2 As System.Windows.Forms.ToolStripMenuItem
 
-    Friend WithEvents MenuItem7 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem8 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem6 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem103 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem112 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem123 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem132 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem143 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem152 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem16 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem17 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SheetView1 As FarPoint.Win.Spread.SheetView
     Friend WithEvents SheetView2 As FarPoint.Win.Spread.SheetView
     Friend WithEvents Worker1 As System.ComponentModel.BackgroundWorker
@@ -85,7 +74,6 @@ Partial Class GrdFrm
     Friend WithEvents OrangeButton2 As RenlevoControls.ButtonOrange
     Friend WithEvents OrangeButton1 As RenlevoControls.ButtonOrange
     Friend WithEvents OrangeButtonSeven As RenlevoControls.ButtonOrange
-    Friend WithEvents TransformationButton As RenlevoControls.ButtonOrange
     Friend WithEvents ClickButtonOrange As RenlevoControls.ButtonOrange
     Friend WithEvents HoverButtonPrimary As RenlevoControls.ButtonNC
     Friend WithEvents ActionButtonSecondary As RenlevoControls.ButtonOrange
@@ -93,33 +81,10 @@ Partial Class GrdFrm
     Friend WithEvents SecondaryButton As RenlevoControls.ButtonNC
     Friend WithEvents ActionButton As RenlevoControls.ButtonOrange
     Friend WithEvents OrangeButton As RenlevoControls.ButtonOrange
-    Friend WithEvents OrangeButtonTwo As RenlevoControls.ButtonOrange
-    Friend WithEvents OrangeButtonFour As RenlevoControls.ButtonOrange
-    Friend WithEvents OrangeButtonFive As RenlevoControls.ButtonOrange
-    Friend WithEvents TransformationsMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents OrangeButtonSix As RenlevoControls.ButtonOrange
-    Friend WithEvents OrangeButtonTen As RenlevoControls.ButtonOrange
-    Friend WithEvents OrangeButtonEleven As RenlevoControls.ButtonOrange
-    Friend WithEvents OrangeButtonEight As RenlevoControls.ButtonOrange
-    Friend WithEvents OrangeButtonNine As RenlevoControls.ButtonOrange
-    Friend WithEvents DataEntrySearchButton As RenlevoControls.ButtonOrange
-    Friend WithEvents PanelMain As RenlevoControls.PanelNC
-    Friend WithEvents DropDownPopupSecond As RenlevoControls.DropDownButtonOrangeCustomPopup
-    Friend WithEvents DropDownPopupMain As RenlevoControls.DropDownButtonOrangeCustomPopup
     Friend WithEvents Button03 As RenlevoControls.ButtonNC
     Friend WithEvents PanelTop As RenlevoControls.PanelNC
     Friend WithEvents SplitContainer1 As RenlevoControls.SplitContainerNC
-    Friend WithEvents MenuItem162 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents AddCaseMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents FilterMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Zephyr As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItemSlot16 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItemPrimary As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItemSecondary As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Amber As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItemSlot14 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Separator042 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents MenuItem153 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SeparatorB As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents PanelCurved As RenlevoControls.PanelCurvedNC
     Friend WithEvents HoverButtonSecondary As RenlevoControls.ButtonNC
@@ -130,34 +95,6 @@ Partial Class GrdFrm
     Friend WithEvents PanelCurvedAlt As RenlevoControls.PanelCurvedNC
     Friend WithEvents SpacerPanel As RenlevoControls.PanelNC
     Friend WithEvents PanelLegend As RenlevoControls.PanelNC
-    Friend WithEvents NoteMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents EditNoteMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem113 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem12 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem133 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem14 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Sable As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem142 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents VariableInfoItem9 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ContextItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuTarget1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ContextItem2 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuTarget2 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ContextItem3 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuTarget3 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Yarrow As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ContextItem4 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuTarget4 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ContextItem5 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuTarget5 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuTarget6 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ContextItem7 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuTarget7 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItemE As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItemC As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItemD As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItemF As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuItem173 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ClickSubscribedOrangeButton As RenlevoControls.ButtonOrange
     Friend WithEvents Label01 As RenlevoControls.LabelNC
     Friend WithEvents Separator04 As System.Windows.Forms.ToolStripSeparator
@@ -172,37 +109,37 @@ Partial Class GrdFrm
         Return Menu_Help_GettingStartedWindow
     End Function
     Friend Function GetMenuItem7() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItem7
+        Return Menu_Help_Videos_DataWindow
     End Function
     Friend Function GetMenuItem8() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItem8
+        Return Menu_Help_Videos_GettingStarted
     End Function
     Friend Function GetMenuItem6() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItem6
+        Return Menu_Help_Videos_AllVideos
     End Function
     Friend Function GetMenuItem103() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItem103
+        Return Menu_Help_Videos_RenamingColumns
     End Function
     Friend Function GetMenuItem112() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItem112
+        Return Menu_Help_Videos_ColumnLabels
     End Function
     Friend Function GetMenuItem123() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItem123
+        Return Menu_Help_Videos_DataTypeFormat
     End Function
     Friend Function GetMenuItem132() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItem132
+        Return Menu_Help_Videos_ValueLabels
     End Function
     Friend Function GetMenuItem143() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItem143
+        Return Menu_Help_Videos_ValueOrder
     End Function
     Friend Function GetMenuItem152() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItem152
+        Return Menu_Help_Videos_Transformations
     End Function
     Friend Function GetMenuItem16() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItem16
+        Return Menu_Help_Videos_Filters
     End Function
     Friend Function GetMenuItem17() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItem17
+        Return Menu_Help_Videos_DataFillTool
     End Function
     Friend Function GetSheetView() As FarPoint.Win.Spread.SheetView
         Return SheetView1
@@ -268,13 +205,13 @@ Partial Class GrdFrm
         Return SplitContainer1
     End Function
     Friend Function GetMainSplitter() As RenlevoControls.SplitContainerNC
-        Return MainSplitter
+        Return SC_FPSDS
     End Function
     Friend Function GetMenuItemSlot13() As System.Windows.Forms.ToolStripMenuItem
         Return Context_Edit_Redo
     End Function
     Friend Function GetFilterMenuItem() As System.Windows.Forms.ToolStripMenuItem
-        Return FilterMenuItem
+        Return Context_Edit_Filter_HideRows
     End Function
     Friend Sub SetSpreadSheet(ByVal value As FarPoint.Win.Spread.FpSpread)
         SpreadSheet = value
@@ -283,19 +220,19 @@ Partial Class GrdFrm
         Return Context_EditVI_Redo
     End Function
     Friend Function GetMenuItemSlot16() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItemSlot16
+        Return Context_EditVI_ValueLabelHome
     End Function
     Friend Function GetMenuItemPrimary() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItemPrimary
+        Return Context_EditVI_FilterActive
     End Function
     Friend Function GetMenuItemSecondary() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItemSecondary
+        Return Context_EditVI_HideFilteredRows
     End Function
     Friend Function GetAmber() As System.Windows.Forms.ToolStripMenuItem
-        Return Amber
+        Return Context_EditVI_GroupByActive
     End Function
     Friend Function GetMenuItemSlot14() As System.Windows.Forms.ToolStripMenuItem
-        Return MenuItemSlot14
+        Return Context_EditVI_Edit
     End Function
     Friend Function GetPanelCurved() As RenlevoControls.PanelCurvedNC
         Return PanelCurved
@@ -1124,17 +1061,6 @@ Partial Class GrdFrm
         Me._panel17 = New RenlevoControls.PanelNC()
         Me._separator143 = New System.Windows.Forms.ToolStripSeparator()
         Me._descStatOpenCurvedPanel = New RenlevoControls.PanelCurvedNC()
-        Me.MenuItem7 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem8 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem6 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem103 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem112 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem123 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem132 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem143 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem152 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem16 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem17 = New System.Windows.Forms.ToolStripMenuItem()
         Me.SheetView1 = New FarPoint.Win.Spread.SheetView()
         Me.SheetView2 = New FarPoint.Win.Spread.SheetView()
         Me.Worker1 = New System.ComponentModel.BackgroundWorker()
@@ -1148,7 +1074,6 @@ Partial Class GrdFrm
         Me.OrangeButton2 = New RenlevoControls.ButtonOrange()
         Me.OrangeButton1 = New RenlevoControls.ButtonOrange()
         Me.OrangeButtonSeven = New RenlevoControls.ButtonOrange()
-        Me.TransformationButton = New RenlevoControls.ButtonOrange()
         Me.ClickButtonOrange = New RenlevoControls.ButtonOrange()
         Me.HoverButtonPrimary = New RenlevoControls.ButtonNC()
         Me.ActionButtonSecondary = New RenlevoControls.ButtonOrange()
@@ -1156,33 +1081,10 @@ Partial Class GrdFrm
         Me.SecondaryButton = New RenlevoControls.ButtonNC()
         Me.ActionButton = New RenlevoControls.ButtonOrange()
         Me.OrangeButton = New RenlevoControls.ButtonOrange()
-        Me.OrangeButtonTwo = New RenlevoControls.ButtonOrange()
-        Me.OrangeButtonFour = New RenlevoControls.ButtonOrange()
-        Me.OrangeButtonFive = New RenlevoControls.ButtonOrange()
-        Me.TransformationsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.OrangeButtonSix = New RenlevoControls.ButtonOrange()
-        Me.OrangeButtonTen = New RenlevoControls.ButtonOrange()
-        Me.OrangeButtonEleven = New RenlevoControls.ButtonOrange()
-        Me.OrangeButtonEight = New RenlevoControls.ButtonOrange()
-        Me.OrangeButtonNine = New RenlevoControls.ButtonOrange()
-        Me.DataEntrySearchButton = New RenlevoControls.ButtonOrange()
-        Me.PanelMain = New RenlevoControls.PanelNC()
-        Me.DropDownPopupSecond = New RenlevoControls.DropDownButtonOrangeCustomPopup()
-        Me.DropDownPopupMain = New RenlevoControls.DropDownButtonOrangeCustomPopup()
         Me.Button03 = New RenlevoControls.ButtonNC()
         Me.PanelTop = New RenlevoControls.PanelNC()
         Me.SplitContainer1 = New RenlevoControls.SplitContainerNC()
-        Me.MenuItem162 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.AddCaseMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.FilterMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Zephyr = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemSlot16 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemPrimary = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemSecondary = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Amber = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemSlot14 = New System.Windows.Forms.ToolStripMenuItem()
         Me.Separator042 = New System.Windows.Forms.ToolStripSeparator()
-        Me.MenuItem153 = New System.Windows.Forms.ToolStripMenuItem()
         Me.SeparatorB = New System.Windows.Forms.ToolStripSeparator()
         Me.PanelCurved = New RenlevoControls.PanelCurvedNC()
         Me.HoverButtonSecondary = New RenlevoControls.ButtonNC()
@@ -1193,34 +1095,6 @@ Partial Class GrdFrm
         Me.PanelCurvedAlt = New RenlevoControls.PanelCurvedNC()
         Me.SpacerPanel = New RenlevoControls.PanelNC()
         Me.PanelLegend = New RenlevoControls.PanelNC()
-        Me.NoteMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.EditNoteMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem113 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem12 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem133 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem14 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Sable = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem142 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.VariableInfoItem9 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ContextItem1 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuTarget1 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ContextItem2 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuTarget2 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ContextItem3 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuTarget3 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Yarrow = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ContextItem4 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuTarget4 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ContextItem5 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuTarget5 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuTarget6 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ContextItem7 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuTarget7 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemE = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemC = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemD = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItemF = New System.Windows.Forms.ToolStripMenuItem()
-        Me.MenuItem173 = New System.Windows.Forms.ToolStripMenuItem()
         Me.ClickSubscribedOrangeButton = New RenlevoControls.ButtonOrange()
         Me.Label01 = New RenlevoControls.LabelNC()
         Me.Separator04 = New System.Windows.Forms.ToolStripSeparator()
@@ -1296,6 +1170,7 @@ Partial Class GrdFrm
         '
         'Menu_Edit_RowsCols
         '
+        Me.Menu_Edit_RowsCols.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Edit_ResizeRC_Defaults, Me.Menu_Edit_ResizeRC_DataTitles, Me.Menu_Edit_ResizeRC_Data})
         Me.Menu_Edit_RowsCols.Name = "Menu_Edit_RowsCols"
         '
         'Menu_Edit_ResizeRC_Defaults
@@ -2225,7 +2100,10 @@ Partial Class GrdFrm
         '
         'zoomTrackBar
         '
+        Me.zoomTrackBar.Maximum = 1900
+        Me.zoomTrackBar.Minimum = 400
         Me.zoomTrackBar.Name = "zoomTrackBar"
+        Me.zoomTrackBar.Value = 1000
         '
         'sizeGripStatusStrip
         '
@@ -2407,7 +2285,7 @@ Partial Class GrdFrm
         '
         'Menu_Edit
         '
-        Me.Menu_Edit.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me._MnuEdit_11, Me.Menu_Edit_Insert, Me.Menu_Edit_Delete, Me.Menu_Edit_RowsCols, Me.Menu_Edit_ResizeRC_Defaults, Me.Menu_Edit_ResizeRC_DataTitles, Me.Menu_Edit_ResizeRC_Data, Me.Menu_Edit_CopyAll, Me.Menu_Edit_CopyAllWithFilter, Me.Menu_Edit_Undo, Me.Menu_Edit_Cut, Me.Menu_Edit_Copy, Me.Menu_Edit_Paste, Me.Menu_Edit_Paste_PasteSpecial, Me.Menu_Edit_PasteRotated, Me.Menu_Edit_Clear, Me.Menu_Edit_Find, Me.Menu_Edit_Replace, Me.Menu_Edit_CopyWithFilter, Me.Menu_Edit_ConditionalSearch, Me.Menu_Edit_Redo, Me._MnuEdit_1, Me._MnuEdit_14, Me.Menu_Edit_AddRowsCols})
+        Me.Menu_Edit.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me._MnuEdit_11, Me.Menu_Edit_Insert, Me.Menu_Edit_Delete, Me.Menu_Edit_RowsCols, Me.Menu_Edit_CopyAll, Me.Menu_Edit_CopyAllWithFilter, Me.Menu_Edit_Undo, Me.Menu_Edit_Cut, Me.Menu_Edit_Copy, Me.Menu_Edit_Paste, Me.Menu_Edit_Paste_PasteSpecial, Me.Menu_Edit_PasteRotated, Me.Menu_Edit_Clear, Me.Menu_Edit_Find, Me.Menu_Edit_Replace, Me.Menu_Edit_CopyWithFilter, Me.Menu_Edit_ConditionalSearch, Me.Menu_Edit_Redo, Me._MnuEdit_1, Me._MnuEdit_14, Me.Menu_Edit_AddRowsCols})
         Me.Menu_Edit.Name = "Menu_Edit"
         '
         'Menu_Help_Databases
@@ -2537,7 +2415,7 @@ Partial Class GrdFrm
         '
         'Context_Edit
         '
-        Me.Context_Edit.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Context_Edit_Insert, Me.Context_Edit_Delete, Me.Context_Edit_Sort, Me.Context_Edit_Fill, Me.Context_Edit_CopyAll, Me.Context_Edit_CopyAllWithFilter, Me.Context_Edit_Undo, Me.Context_Edit_Cut, Me.Context_Edit_Copy, Me.Context_Edit_Paste, Me.Context_Edit_PasteRotated, Me.Context_Edit_Clear, Me.Context_Edit_Find, Me.Context_Edit_Replace, Me.Context_Edit_Font, Me.Context_Edit_ResizeRC_Defaults, Me.Context_Edit_ResizeRC_DataTitles, Me.Context_Edit_ResizeRC_Data, Me.Context_Edit_CopyWithFilter, Me.Context_Edit_DataEntrySearch, Me.Context_Edit_ConditionalSearch, Me.Context_Edit_Redo, Me.Context_Edit_VarInfo, Me.Context_Edit_RowsCols, Me.Context_Edit_Rename, Me.Context_Edit_AddRowsCols, Me.Context_Edit_Filter, Me.Context_Edit_Transformations, Me.Context_Edit_GroupBy})
+        Me.Context_Edit.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Context_Edit_Insert, Me.Context_Edit_Delete, Me.Context_Edit_Sort, Me.Context_Edit_Fill, Me.Context_Edit_CopyAll, Me.Context_Edit_CopyAllWithFilter, Me.Context_Edit_Undo, Me.Context_Edit_Cut, Me.Context_Edit_Copy, Me.Context_Edit_Paste, Me.Context_Edit_PasteRotated, Me.Context_Edit_Clear, Me.Context_Edit_Find, Me.Context_Edit_Replace, Me.Context_Edit_Font, Me.Context_Edit_CopyWithFilter, Me.Context_Edit_DataEntrySearch, Me.Context_Edit_ConditionalSearch, Me.Context_Edit_Redo, Me.Context_Edit_VarInfo, Me.Context_Edit_RowsCols, Me.Context_Edit_Rename, Me.Context_Edit_AddRowsCols, Me.Context_Edit_Filter, Me.Context_Edit_Transformations, Me.Context_Edit_GroupBy})
         Me.Context_Edit.Name = "Context_Edit"
         '
         'Context_Edit_Redo
@@ -2567,6 +2445,7 @@ Partial Class GrdFrm
         '
         'Context_Edit_RowsCols
         '
+        Me.Context_Edit_RowsCols.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Context_Edit_ResizeRC_Defaults, Me.Context_Edit_ResizeRC_DataTitles, Me.Context_Edit_ResizeRC_Data})
         Me.Context_Edit_RowsCols.Name = "Context_Edit_RowsCols"
         '
         'FormulaTextBox
@@ -2580,7 +2459,7 @@ Partial Class GrdFrm
         '
         'Context_EditVI
         '
-        Me.Context_EditVI.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Context_EditVI_CopyAll, Me.Context_EditVI_Insert, Me.Context_EditVI_Delete, Me.Context_EditVI_Undo, Me.Context_EditVI_Cut, Me.Context_EditVI_Copy, Me.Context_EditVI_Paste, Me.Context_EditVI_PasteRotated, Me.Context_EditVI_Clear, Me.Context_EditVI_Edit, Me.Context_EditVI_Redo, Me.Context_EditVI_ValueLabelHome, Me.Context_EditVI_FilterActive, Me.Context_EditVI_HideFilteredRows, Me.Context_EditVI_Rename, Me.Context_EditVI_HideTable, Me.Context_EditVI_GroupByActive})
+        Me.Context_EditVI.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Context_EditVI_CopyAll, Me.Context_EditVI_Insert, Me.Context_EditVI_Delete, Me.Context_EditVI_Undo, Me.Context_EditVI_Cut, Me.Context_EditVI_Copy, Me.Context_EditVI_Paste, Me.Context_EditVI_PasteRotated, Me.Context_EditVI_Clear, Me.Separator042, Me.Context_EditVI_Edit, Me.Context_EditVI_Redo, Me.SeparatorB, Me.Context_EditVI_ValueLabelHome, Me.Context_EditVI_FilterActive, Me.Context_EditVI_HideFilteredRows, Me.Context_EditVI_Rename, Me.Context_EditVI_HideTable, Me.Context_EditVI_GroupByActive})
         Me.Context_EditVI.Name = "Context_EditVI"
         '
         'Context_EditVI_Edit
@@ -2935,38 +2814,47 @@ Partial Class GrdFrm
         'Menu_View_Zoom_40
         '
         Me.Menu_View_Zoom_40.Name = "Menu_View_Zoom_40"
+        Me.Menu_View_Zoom_40.Text = "40"
         '
         'Menu_View_Zoom_50
         '
         Me.Menu_View_Zoom_50.Name = "Menu_View_Zoom_50"
+        Me.Menu_View_Zoom_50.Text = "50"
         '
         'Menu_View_Zoom_75
         '
         Me.Menu_View_Zoom_75.Name = "Menu_View_Zoom_75"
+        Me.Menu_View_Zoom_75.Text = "75"
         '
         'Menu_View_Zoom_100
         '
         Me.Menu_View_Zoom_100.Name = "Menu_View_Zoom_100"
+        Me.Menu_View_Zoom_100.Text = "100"
         '
         'Menu_View_Zoom_125
         '
         Me.Menu_View_Zoom_125.Name = "Menu_View_Zoom_125"
+        Me.Menu_View_Zoom_125.Text = "125"
         '
         'Menu_View_Zoom_150
         '
         Me.Menu_View_Zoom_150.Name = "Menu_View_Zoom_150"
+        Me.Menu_View_Zoom_150.Text = "150"
         '
         'Menu_View_Zoom_200
         '
         Me.Menu_View_Zoom_200.Name = "Menu_View_Zoom_200"
+        Me.Menu_View_Zoom_200.Text = "200"
         '
         'Menu_View_Zoom_300
         '
         Me.Menu_View_Zoom_300.Name = "Menu_View_Zoom_300"
+        Me.Menu_View_Zoom_300.Text = "300"
         '
         'Menu_View_Zoom_400
         '
         Me.Menu_View_Zoom_400.Name = "Menu_View_Zoom_400"
+        Me.Menu_View_Zoom_400.Text = "400"
         '
         'ToolStripSeparator51
         '
@@ -3717,6 +3605,8 @@ Partial Class GrdFrm
         '
         'Panel_UpgradeAd
         '
+        Me.Panel_UpgradeAd.Controls.Add(Me.Btn_CloseUpgradeAd)
+        Me.Panel_UpgradeAd.Controls.Add(Me.Btn_UpgradeAd)
         Me.Panel_UpgradeAd.Name = "Panel_UpgradeAd"
         '
         'Btn_CloseUpgradeAd
@@ -4078,7 +3968,7 @@ Partial Class GrdFrm
         '
         'MainMenu
         '
-        Me.MainMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File, Me.Menu_Edit, Me.Menu_View, Me.Menu_Data, Me.Menu_Analysis, Me.Menu_Graphics, Me.Menu_Tools, Me.Menu_Window, Me.Menu_Help})
+        Me.MainMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File, Me.Menu_Edit, Me.Menu_View, Me.Menu_Data, Me.Menu_Analysis, Me.Menu_Graphics, Me.Menu_Tools, Me.Menu_Window, Me.Menu_Help, Me.ClickMenuItem})
         Me.MainMenu.Name = "MainMenu"
         '
         'Spread
@@ -4100,6 +3990,15 @@ Partial Class GrdFrm
         'MainPanel
         '
         Me.MainPanel.Controls.Add(Me.Btn_Open)
+        Me.MainPanel.Controls.Add(Me.Btn_New)
+        Me.MainPanel.Controls.Add(Me.Btn_Last)
+        Me.MainPanel.Controls.Add(Me.Btn_Save)
+        Me.MainPanel.Controls.Add(Me.Btn_NavWindow)
+        Me.MainPanel.Controls.Add(Me.Btn_Output)
+        Me.MainPanel.Controls.Add(Me.Btn_OutputGallery)
+        Me.MainPanel.Controls.Add(Me.Btn_Fill)
+        Me.MainPanel.Controls.Add(Me.Btn_Sort)
+        Me.MainPanel.Controls.Add(Me.Btn_DataEntrySearch)
         Me.MainPanel.Name = "MainPanel"
         '
         'ClickMenuItem
@@ -4191,50 +4090,6 @@ Partial Class GrdFrm
         '
         Me._descStatOpenCurvedPanel.Name = "_descStatOpenCurvedPanel"
         '
-        'MenuItem7
-        '
-        Me.MenuItem7.Name = "MenuItem7"
-        '
-        'MenuItem8
-        '
-        Me.MenuItem8.Name = "MenuItem8"
-        '
-        'MenuItem6
-        '
-        Me.MenuItem6.Name = "MenuItem6"
-        '
-        'MenuItem103
-        '
-        Me.MenuItem103.Name = "MenuItem103"
-        '
-        'MenuItem112
-        '
-        Me.MenuItem112.Name = "MenuItem112"
-        '
-        'MenuItem123
-        '
-        Me.MenuItem123.Name = "MenuItem123"
-        '
-        'MenuItem132
-        '
-        Me.MenuItem132.Name = "MenuItem132"
-        '
-        'MenuItem143
-        '
-        Me.MenuItem143.Name = "MenuItem143"
-        '
-        'MenuItem152
-        '
-        Me.MenuItem152.Name = "MenuItem152"
-        '
-        'MenuItem16
-        '
-        Me.MenuItem16.Name = "MenuItem16"
-        '
-        'MenuItem17
-        '
-        Me.MenuItem17.Name = "MenuItem17"
-        '
         'SpreadSheet
         '
         Me.SpreadSheet.ContextMenuStrip = Me.Context_FPSDS
@@ -4276,10 +4131,6 @@ Partial Class GrdFrm
         '
         Me.OrangeButtonSeven.Name = "OrangeButtonSeven"
         '
-        'TransformationButton
-        '
-        Me.TransformationButton.Name = "TransformationButton"
-        '
         'ClickButtonOrange
         '
         Me.ClickButtonOrange.Name = "ClickButtonOrange"
@@ -4308,58 +4159,6 @@ Partial Class GrdFrm
         '
         Me.OrangeButton.Name = "OrangeButton"
         '
-        'OrangeButtonTwo
-        '
-        Me.OrangeButtonTwo.Name = "OrangeButtonTwo"
-        '
-        'OrangeButtonFour
-        '
-        Me.OrangeButtonFour.Name = "OrangeButtonFour"
-        '
-        'OrangeButtonFive
-        '
-        Me.OrangeButtonFive.Name = "OrangeButtonFive"
-        '
-        'TransformationsMenuItem
-        '
-        Me.TransformationsMenuItem.Name = "TransformationsMenuItem"
-        '
-        'OrangeButtonSix
-        '
-        Me.OrangeButtonSix.Name = "OrangeButtonSix"
-        '
-        'OrangeButtonTen
-        '
-        Me.OrangeButtonTen.Name = "OrangeButtonTen"
-        '
-        'OrangeButtonEleven
-        '
-        Me.OrangeButtonEleven.Name = "OrangeButtonEleven"
-        '
-        'OrangeButtonEight
-        '
-        Me.OrangeButtonEight.Name = "OrangeButtonEight"
-        '
-        'OrangeButtonNine
-        '
-        Me.OrangeButtonNine.Name = "OrangeButtonNine"
-        '
-        'DataEntrySearchButton
-        '
-        Me.DataEntrySearchButton.Name = "DataEntrySearchButton"
-        '
-        'PanelMain
-        '
-        Me.PanelMain.Name = "PanelMain"
-        '
-        'DropDownPopupSecond
-        '
-        Me.DropDownPopupSecond.Name = "DropDownPopupSecond"
-        '
-        'DropDownPopupMain
-        '
-        Me.DropDownPopupMain.Name = "DropDownPopupMain"
-        '
         'Button03
         '
         Me.Button03.Name = "Button03"
@@ -4372,49 +4171,9 @@ Partial Class GrdFrm
         '
         Me.SplitContainer1.Name = "SplitContainer1"
         '
-        'MenuItem162
-        '
-        Me.MenuItem162.Name = "MenuItem162"
-        '
-        'AddCaseMenuItem
-        '
-        Me.AddCaseMenuItem.Name = "AddCaseMenuItem"
-        '
-        'FilterMenuItem
-        '
-        Me.FilterMenuItem.Name = "FilterMenuItem"
-        '
-        'Zephyr
-        '
-        Me.Zephyr.Name = "Zephyr"
-        '
-        'MenuItemSlot16
-        '
-        Me.MenuItemSlot16.Name = "MenuItemSlot16"
-        '
-        'MenuItemPrimary
-        '
-        Me.MenuItemPrimary.Name = "MenuItemPrimary"
-        '
-        'MenuItemSecondary
-        '
-        Me.MenuItemSecondary.Name = "MenuItemSecondary"
-        '
-        'Amber
-        '
-        Me.Amber.Name = "Amber"
-        '
-        'MenuItemSlot14
-        '
-        Me.MenuItemSlot14.Name = "MenuItemSlot14"
-        '
         'Separator042
         '
         Me.Separator042.Name = "Separator042"
-        '
-        'MenuItem153
-        '
-        Me.MenuItem153.Name = "MenuItem153"
         '
         'SeparatorB
         '
@@ -4455,118 +4214,6 @@ Partial Class GrdFrm
         'PanelLegend
         '
         Me.PanelLegend.Name = "PanelLegend"
-        '
-        'NoteMenuItem
-        '
-        Me.NoteMenuItem.Name = "NoteMenuItem"
-        '
-        'EditNoteMenuItem
-        '
-        Me.EditNoteMenuItem.Name = "EditNoteMenuItem"
-        '
-        'MenuItem113
-        '
-        Me.MenuItem113.Name = "MenuItem113"
-        '
-        'MenuItem12
-        '
-        Me.MenuItem12.Name = "MenuItem12"
-        '
-        'MenuItem133
-        '
-        Me.MenuItem133.Name = "MenuItem133"
-        '
-        'MenuItem14
-        '
-        Me.MenuItem14.Name = "MenuItem14"
-        '
-        'Sable
-        '
-        Me.Sable.Name = "Sable"
-        '
-        'MenuItem142
-        '
-        Me.MenuItem142.Name = "MenuItem142"
-        '
-        'VariableInfoItem9
-        '
-        Me.VariableInfoItem9.Name = "VariableInfoItem9"
-        '
-        'ContextItem1
-        '
-        Me.ContextItem1.Name = "ContextItem1"
-        '
-        'MenuTarget1
-        '
-        Me.MenuTarget1.Name = "MenuTarget1"
-        '
-        'ContextItem2
-        '
-        Me.ContextItem2.Name = "ContextItem2"
-        '
-        'MenuTarget2
-        '
-        Me.MenuTarget2.Name = "MenuTarget2"
-        '
-        'ContextItem3
-        '
-        Me.ContextItem3.Name = "ContextItem3"
-        '
-        'MenuTarget3
-        '
-        Me.MenuTarget3.Name = "MenuTarget3"
-        '
-        'Yarrow
-        '
-        Me.Yarrow.Name = "Yarrow"
-        '
-        'ContextItem4
-        '
-        Me.ContextItem4.Name = "ContextItem4"
-        '
-        'MenuTarget4
-        '
-        Me.MenuTarget4.Name = "MenuTarget4"
-        '
-        'ContextItem5
-        '
-        Me.ContextItem5.Name = "ContextItem5"
-        '
-        'MenuTarget5
-        '
-        Me.MenuTarget5.Name = "MenuTarget5"
-        '
-        'MenuTarget6
-        '
-        Me.MenuTarget6.Name = "MenuTarget6"
-        '
-        'ContextItem7
-        '
-        Me.ContextItem7.Name = "ContextItem7"
-        '
-        'MenuTarget7
-        '
-        Me.MenuTarget7.Name = "MenuTarget7"
-        '
-        'MenuItemE
-        '
-        Me.MenuItemE.Name = "MenuItemE"
-        '
-        'MenuItemC
-        '
-        Me.MenuItemC.Name = "MenuItemC"
-        '
-        'MenuItemD
-        '
-        Me.MenuItemD.Name = "MenuItemD"
-        '
-        'MenuItemF
-        '
-        Me.MenuItemF.Name = "MenuItemF"
-        '
-        'MenuItem173
-        '
-        Me.MenuItem173.Name = "MenuItem173"
         '
         'ClickSubscribedOrangeButton
         '
@@ -4679,11 +4326,7 @@ Partial Class GrdFrm
         Me.Controls.Add(Me.Panel_FormulaGrayBack)
         Me.Controls.Add(Me.PanelCurved_FormulaView)
         Me.Controls.Add(Me.Btn_Help)
-        Me.Controls.Add(Me.Btn_New)
         Me.Controls.Add(Me.PanelNC224)
-        Me.Controls.Add(Me.Btn_Last)
-        Me.Controls.Add(Me.Btn_Save)
-        Me.Controls.Add(Me.Btn_NavWindow)
         Me.Controls.Add(Me.PanelNC3)
         Me.Controls.Add(Me.Btn_EditVI)
         Me.Controls.Add(Me.PanelNC11)
@@ -4691,10 +4334,6 @@ Partial Class GrdFrm
         Me.Controls.Add(Me.PanelNC215)
         Me.Controls.Add(Me.ToolStrip1)
         Me.Controls.Add(Me.Panel_EditButtonsCover)
-        Me.Controls.Add(Me.Btn_Fill)
-        Me.Controls.Add(Me.Btn_Sort)
-        Me.Controls.Add(Me.Btn_Output)
-        Me.Controls.Add(Me.Btn_OutputGallery)
         Me.Controls.Add(Me.PanelCurved_EditBar)
         Me.Controls.Add(Me.PanelNC5)
         Me.Controls.Add(Me.PanelNC10)
@@ -4740,8 +4379,6 @@ Partial Class GrdFrm
         Me.Controls.Add(Me.Btn_DescStatOptions)
         Me.Controls.Add(Me.TextBoxNC1)
         Me.Controls.Add(Me.Panel_UpgradeAd)
-        Me.Controls.Add(Me.Btn_CloseUpgradeAd)
-        Me.Controls.Add(Me.Btn_UpgradeAd)
         Me.Controls.Add(Me.LabelNC22)
         Me.Controls.Add(Me.PanelNC21)
         Me.Controls.Add(Me.StatusBtn_GroupBy)
@@ -4751,7 +4388,6 @@ Partial Class GrdFrm
         Me.Controls.Add(Me.PanelNC223)
         Me.Controls.Add(Me.PanelNC222)
         Me.Controls.Add(Me.PanelNC221)
-        Me.Controls.Add(Me.Btn_DataEntrySearch)
         Me.Controls.Add(Me.StatusLabel_Comments)
         Me.Controls.Add(Me.fpsSplit)
         Me.Controls.Add(Me.helpButton)
@@ -4799,7 +4435,6 @@ Partial Class GrdFrm
         Me.Controls.Add(Me.OrangeButton2)
         Me.Controls.Add(Me.OrangeButton1)
         Me.Controls.Add(Me.OrangeButtonSeven)
-        Me.Controls.Add(Me.TransformationButton)
         Me.Controls.Add(Me.ClickButtonOrange)
         Me.Controls.Add(Me.HoverButtonPrimary)
         Me.Controls.Add(Me.ActionButtonSecondary)
@@ -4807,18 +4442,6 @@ Partial Class GrdFrm
         Me.Controls.Add(Me.SecondaryButton)
         Me.Controls.Add(Me.ActionButton)
         Me.Controls.Add(Me.OrangeButton)
-        Me.Controls.Add(Me.OrangeButtonTwo)
-        Me.Controls.Add(Me.OrangeButtonFour)
-        Me.Controls.Add(Me.OrangeButtonFive)
-        Me.Controls.Add(Me.OrangeButtonSix)
-        Me.Controls.Add(Me.OrangeButtonTen)
-        Me.Controls.Add(Me.OrangeButtonEleven)
-        Me.Controls.Add(Me.OrangeButtonEight)
-        Me.Controls.Add(Me.OrangeButtonNine)
-        Me.Controls.Add(Me.DataEntrySearchButton)
-        Me.Controls.Add(Me.PanelMain)
-        Me.Controls.Add(Me.DropDownPopupSecond)
-        Me.Controls.Add(Me.DropDownPopupMain)
         Me.Controls.Add(Me.Button03)
         Me.Controls.Add(Me.PanelTop)
         Me.Controls.Add(Me.SplitContainer1)

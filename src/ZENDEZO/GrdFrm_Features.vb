@@ -38,7 +38,7 @@ Partial Public NotInheritable Class GrdFrm
 			' distinct.
 			_favoritesMenuItems(item) = New ToolStripMenuItem(StringTable.ReadString(265808) & item)
 			_favoritesMenuItems(item).Name = StringTable.ReadString(268117) & item
-			MenuItem173.DropDownItems.Add(_favoritesMenuItems(item))
+			Menu_File_Recent.DropDownItems.Add(_favoritesMenuItems(item))
 		Next item
 
 		_favoritesMenuItems(1).Image = ImageResources.File_OpenLast

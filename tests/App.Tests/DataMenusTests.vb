@@ -21,11 +21,11 @@ Public Class DataMenusTests
             Dim sortItem As System.Windows.Forms.ToolStripItem = grd.Menu_Data.DropDownItems.Find("Menu_Data_Sort", False).Single()
             Assert.Contains(grd.Menu_Data, grd.MainMenu.Items.Cast(Of System.Windows.Forms.ToolStripItem)())
 
-            SortByVariable1(sortItem, False)
+            SortByVariable1(AddressOf sortItem.PerformClick, False)
             Assert.Equal({5.0, 4.0, 3.0, 2.0, 1.0}, Enumerable.Range(0, 5).Select(Function(r) CDbl(grd.Sheet.GetValue(r, 0))))
             Assert.Equal({"e", "d", "c", "b", "a"}, Enumerable.Range(0, 5).Select(Function(r) CStr(grd.Sheet.GetValue(r, 1))))
 
-            SortByVariable1(sortItem, True)
+            SortByVariable1(AddressOf sortItem.PerformClick, True)
             Assert.Equal({1.0, 2.0, 3.0, 4.0, 5.0}, Enumerable.Range(0, 5).Select(Function(r) CDbl(grd.Sheet.GetValue(r, 0))))
             Assert.Equal({"a", "b", "c", "d", "e"}, Enumerable.Range(0, 5).Select(Function(r) CStr(grd.Sheet.GetValue(r, 1))))
         Finally
@@ -58,6 +58,69 @@ Public Class DataMenusTests
     End Sub
 
     ''' <summary>
+    ''' The user types 150 into the zoom box and presses Enter: the sheet is shown at 150%, and View >
+    ''' Zoom, on opening, ticks its 150% item alone (OnZoomKeyPress, UpdateZoomMenuChecks).
+    ''' </summary>
+    <Fact>
+    Public Sub ZoomTypedInTheZoomBoxZoomsTheSheetAndIsTickedInViewZoom()
+        Dim grd As ZENDEZO.GrdFrm = ProcedureRun.NewDataFile()
+        Try
+            grd.GetComboBoxMain().Text = "150"
+            ProcedureRun.RaiseControlEvent(grd.GetComboBoxMain(), "OnKeyPress", New System.Windows.Forms.KeyPressEventArgs(ChrW(13)))
+            Assert.Equal(1.5F, grd.PreviewSpread.ZoomFactor)
+
+            grd.Menu_View.ShowDropDown()
+            grd.Menu_View_Zoom.ShowDropDown()
+            Assert.True(grd.Menu_View_Zoom_150.Checked)
+            Assert.False(grd.Menu_View_Zoom_100.Checked)
+        Finally
+            grd.Menu_View.HideDropDown()
+            grd.GetComboBoxMain().Text = "100"
+            ProcedureRun.RaiseControlEvent(grd.GetComboBoxMain(), "OnKeyPress", New System.Windows.Forms.KeyPressEventArgs(ChrW(13)))
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The grid's context menu, Transformations > Auto-recalculate: automatic recalculation is
+    ''' ticked there and in Data > Transformations, and Recalculate all is offered no more; a second
+    ''' click turns it off again.
+    ''' </summary>
+    <Fact>
+    Public Sub ContextAutoRecalculateTicksItInTheContextAndDataMenus()
+        Dim grd As ZENDEZO.GrdFrm = LoadedDataWindow()
+        Try
+            Dim transformations = CType(grd.Context_Edit.Items("Context_Edit_Transformations"), System.Windows.Forms.ToolStripMenuItem)
+            Dim item = CType(transformations.DropDownItems("Context_Edit_Transformations_Autorecalc"), System.Windows.Forms.ToolStripMenuItem)
+            Dim wasOn As Boolean = grd.Menu_Data_Transformations_AutoRecalc.Checked
+            item.PerformClick()
+            Assert.NotEqual(wasOn, grd.Menu_Data_Transformations_AutoRecalc.Checked)
+            Assert.Equal(grd.Menu_Data_Transformations_AutoRecalc.Checked, item.Checked)
+            Assert.Equal(wasOn, grd.Menu_Data_Transformations_RecalcAll.Enabled)
+            item.PerformClick()
+            Assert.Equal(wasOn, grd.Menu_Data_Transformations_AutoRecalc.Checked)
+        Finally
+            grd.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The toolbar's Sort button opens the same sort dialog as Data > Sort (OnToolbarButtonClick).
+    ''' </summary>
+    <Fact>
+    Public Sub TheToolbarSortButtonSortsTheSheet()
+        Dim grd As ZENDEZO.GrdFrm = LoadedDataWindow()
+        Try
+            For r As Integer = 0 To 2
+                grd.Sheet.SetValue(r, 0, CDbl({2, 3, 1}(r)))
+            Next
+            SortByVariable1(Sub() ProcedureRun.RaiseControlEvent(grd.Btn_Sort, "OnClick", EventArgs.Empty), False)
+            Assert.Equal({3.0, 2.0, 1.0}, Enumerable.Range(0, 3).Select(Function(r) CDbl(grd.Sheet.GetValue(r, 0))))
+        Finally
+            grd.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The data window with a new data file (ProcedureRun.NewDataFile), its Load run as far as the
     ''' hidden-store wall.
     ''' </summary>
@@ -71,8 +134,8 @@ Public Class DataMenusTests
         Return grd
     End Function
 
-    ''' <summary>Clicks the sort item; in the dialog the user picks variable 1 and an order and presses OK.</summary>
-    Private Shared Sub SortByVariable1(ByVal sortItem As System.Windows.Forms.ToolStripItem, ByVal ascending As Boolean)
+    ''' <summary>Clicks Sort; in the dialog the user picks variable 1 and an order and presses OK.</summary>
+    Private Shared Sub SortByVariable1(ByVal clickSort As Action, ByVal ascending As Boolean)
         Dim dialog As ZENDEZO.SpreadSortFrm = AppHost.Forms.SortSheetDlg
         AddHandler dialog.Shown,
             Sub()
@@ -81,7 +144,7 @@ Public Class DataMenusTests
                 dialog.Var1DescendingRadio.Checked = Not ascending
                 dialog.OkButton.PerformClick()
             End Sub
-        sortItem.PerformClick()
+        clickSort()
     End Sub
 
 End Class

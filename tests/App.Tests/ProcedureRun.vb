@@ -123,4 +123,12 @@ Friend Module ProcedureRun
         GlobalSettings.PageDimension.FillSymbols()
     End Sub
 
+    ''' <summary>
+    ''' Raises a control's event as the user's action raises it, through its protected On method
+    ''' (OnGotFocus, OnKeyPress, OnClick): a window that is not shown takes no focus, keys or clicks.
+    ''' </summary>
+    Friend Sub RaiseControlEvent(ByVal control As Object, ByVal onMethod As String, ByVal e As EventArgs)
+        control.GetType().GetMethod(onMethod, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {e.GetType()}, Nothing).Invoke(control, {e})
+    End Sub
+
 End Module
