@@ -266,8 +266,8 @@ Namespace Reporting
                 Return My.Forms.SurviveFrm
             End Function
 
-            Public Function GetNoteForm() As ZENDEZO.NoteFrm
-                Return My.Forms.NoteFrm
+            Public Function GetNoteForm() As ZENDEZO.ValueOrderFrm
+                Return My.Forms.ValueOrderFrm
             End Function
 
             Public Function GetDatabase() As ZENDEZO.NoteFrm
