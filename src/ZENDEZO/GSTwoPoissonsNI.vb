@@ -210,7 +210,6 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 	Private Focus As Object
 	Private Hover As Object
 	Private Drag As Object
-	Private Cursor As Object
 	Private Tooltip As Object
 	Private LegendTitle As String
 	Private NumberFormat As String

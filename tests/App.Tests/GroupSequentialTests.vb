@@ -163,4 +163,200 @@ Public Class GroupSequentialTests
         Assert.Contains("310.01183087", report)
     End Sub
 
+    ''' <summary>
+    ''' A design whose first look holds data: the values typed into column 1 with stage 1 in
+    ''' column 2 and, for two-sample designs, the group in column 3; two equally spaced looks,
+    ''' design 1 (41 = 0) with the upper alternative (64 = 1), O'Brien-Fleming-type spending (85 =
+    ''' 1) of a one-sided alpha 0.025 (70), beta 0.1 (71), sigma 1 (114, 115), the short report
+    ''' (315 = 1), the planned values (69, 74) and N a group (116, 117), the level names (327, 328)
+    ''' empty, the margin 0.1 (336) of the designs of proportions and counts. Runs procId's entry
+    ''' as PanelFrm dispatches it, with the screen's units per inch that the start sets (the report
+    ''' measures its headings by them), and gives the report text.
+    ''' </summary>
+    Private Shared Function RunFirstLook(ByVal procId As Integer, ByVal values() As Double, ByVal groups() As Double, ByVal planned1 As String, ByVal planned2 As String, ByVal n As String) As String
+        Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
+        For row As Integer = 0 To values.Length - 1
+            grid.Sheet.SetValue(row, 0, values(row))
+            grid.Sheet.SetValue(row, 1, 1.0)
+            If groups IsNot Nothing Then grid.Sheet.SetValue(row, 2, groups(row))
+        Next
+        ProcedureRun.OpenReportWindows()
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewDesignPanel()
+        panel.PanelObjects(126).V(0) = "3"
+        panel.PanelObjects(327).V(0) = ""
+        panel.PanelObjects(328).V(0) = ""
+        panel.PanelObjects(54).V(0) = 2
+        panel.PanelObjects(64).V(0) = 1
+        panel.PanelObjects(85).V(0) = 1
+        panel.PanelObjects(70).V(0) = "0.025"
+        panel.PanelObjects(71).V(0) = "0.1"
+        panel.PanelObjects(69).V(0) = planned1
+        panel.PanelObjects(74).V(0) = planned2
+        panel.PanelObjects(114).V(0) = "1"
+        panel.PanelObjects(115).V(0) = "1"
+        panel.PanelObjects(116).V(0) = n
+        panel.PanelObjects(117).V(0) = n
+        panel.PanelObjects(142).V(0) = "95"
+        panel.PanelObjects(315).V(0) = 1
+        panel.PanelObjects(336).V(0) = "0.1"
+
+        Dim unitsX As Single = GlobalSettings.CurrentUserInfo.ScreenTwipsPerInchX
+        Dim unitsY As Single = GlobalSettings.CurrentUserInfo.ScreenTwipsPerInchY
+        Using screen As System.Drawing.Graphics = panel.CreateGraphics()
+            GlobalSettings.CurrentUserInfo.ScreenTwipsPerInchX = screen.DpiX
+            GlobalSettings.CurrentUserInfo.ScreenTwipsPerInchY = screen.DpiY
+        End Using
+        Try
+            Select Case procId
+                Case 500
+                    Dim newProc As New ZENDEZO.GSTwoMeans
+                    newProc.BuildGroupSequentialDesign(procId, panel.PanelObjects, panel)
+                Case 505
+                    Dim newProc As New ZENDEZO.GSTwoMeansSM
+                    newProc.BuildGroupSequentialDesign(procId, panel.PanelObjects, panel)
+                Case 508
+                    Dim newProc As New ZENDEZO.GSTwoPropsNI
+                    newProc.LoadDesignData(procId, panel.PanelObjects, panel)
+                Case 509
+                    Dim newProc As New ZENDEZO.GSTwoPropsSM
+                    newProc.BuildDesign(procId, panel.PanelObjects, panel)
+                Case 519
+                    Dim newProc As New ZENDEZO.GSOneMeanZNI
+                    newProc.LoadDesign(procId, panel.PanelObjects, panel)
+                Case 522
+                    Dim newProc As New ZENDEZO.GSOneMeanZSM
+                    newProc.LoadPanelDesign(procId, panel.PanelObjects, panel)
+                Case 525
+                    Dim newProc As New ZENDEZO.GSOneProp
+                    newProc.LoadDesign(procId, panel.PanelObjects, panel)
+                Case 526
+                    Dim newProc As New ZENDEZO.GSOnePropNI
+                    newProc.LoadDesignParameters(procId, panel.PanelObjects, panel)
+                Case 528
+                    Dim newProc As New ZENDEZO.GSTwoPoissons
+                    newProc.BuildStageDesign(procId, panel.PanelObjects, panel)
+                Case 529
+                    Dim newProc As New ZENDEZO.GSTwoPoissonsNI
+                    newProc.ComputeGroupSequentialDesign(procId, panel.PanelObjects, panel)
+                Case 530
+                    Dim newProc As New ZENDEZO.GSTwoPoissonsSM
+                    newProc.BuildGroupSequentialDesign(procId, panel.PanelObjects, panel)
+                Case 531
+                    Dim newProc As New ZENDEZO.GSOnePoisson
+                    newProc.BuildGroupSequentialDesign(procId, panel.PanelObjects, panel)
+                Case 532
+                    Dim newProc As New ZENDEZO.GSOnePoissonNI
+                    newProc.BuildDesignToPanel(procId, panel.PanelObjects, panel)
+            End Select
+        Finally
+            GlobalSettings.CurrentUserInfo.ScreenTwipsPerInchX = unitsX
+            GlobalSettings.CurrentUserInfo.ScreenTwipsPerInchY = unitsY
+        End Try
+        GlobalSettings.IsProbabilityCalculated = False
+        Return GlobalSettings.LastOutputForm.TextControl1.Text
+    End Function
+
+    ''' <summary>
+    ''' The two-means designs with a known sigma (500 GSTwoMeans, 505 GSTwoMeansSM) at a first look
+    ''' holding group 1 (1, 3, 2, 4) and group 2 (0, 2, 1, 3).
+    ''' </summary>
+    <Theory>
+    <InlineData(500)>
+    <InlineData(505)>
+    Public Sub TwoMeansFirstLookReportsZOfTheObservedDifference(ByVal procId As Integer)
+        ' Means 2.5 and 1.5, each standard deviation Sqrt(5 / 3) = 1.2909944; with sigma 1 the
+        ' error of the difference is Sqrt(1/4 + 1/4) = 0.7071068 and z = 1 / 0.7071068 = Sqrt(2) =
+        ' 1.4142136. The look's information 1 / (1/4 + 1/4) = 2 is 0.08 of the maximum
+        ' 1 / (1/50 + 1/50) = 25. Cells stand side by side: look, n1, n2, means, deviations, error;
+        ' look, z, (no second statistic), fraction.
+        Dim report As String = RunFirstLook(procId, {1, 3, 2, 4, 0, 2, 1, 3}, {1, 1, 1, 1, 2, 2, 2, 2}, "1", "0", "50")
+        Assert.Contains("1442.51.51.290994448735811.2909944487358110.707106781186548]", report)
+        Assert.Contains("11.4142135623730900.08]", report)
+    End Sub
+
+    ''' <summary>
+    ''' The one-mean designs with a known sigma (519 GSOneMeanZNI, 522 GSOneMeanZSM) at a first look
+    ''' holding 1, 3, 2, 4, against the null mean 2.
+    ''' </summary>
+    <Theory>
+    <InlineData(519)>
+    <InlineData(522)>
+    Public Sub OneMeanFirstLookReportsZAgainstTheNullMean(ByVal procId As Integer)
+        ' Mean 2.5, standard deviation 1.2909944; with sigma 1 the error is 1 / Sqrt(4) = 0.5, so
+        ' z = (2.5 - 2) / 0.5 = 1, and P(Z > 1) = 0.1586553. The look's information 4 is 0.04 of
+        ' 100. Cells: look, n, mean, deviation, difference, error; look, z, (none), fraction;
+        ' look, probability.
+        Dim report As String = RunFirstLook(procId, {1, 3, 2, 4}, Nothing, "3", "2", "100")
+        Assert.Contains("142.51.290994448735810.50.5]", report)
+        Assert.Contains("1100.04]", report)
+        Assert.Contains("10.158655253931473", report)
+    End Sub
+
+    ''' <summary>
+    ''' The two-proportions designs against the margin 0.1 (508 GSTwoPropsNI for non-inferiority,
+    ''' 509 GSTwoPropsSM for superiority) at a first look holding group 1 (1, 1, 1, 0) and group 2
+    ''' (1, 0, 0, 0).
+    ''' </summary>
+    <Theory>
+    <InlineData(508, "11.14309521329882")>
+    <InlineData(509, "10.48989794855663")>
+    Public Sub TwoProportionsFirstLookReportsTheDifferenceAndItsError(ByVal procId As Integer, ByVal z As String)
+        ' Proportions 3/4 and 1/4, difference 0.5, unpooled error Sqrt(2 * 0.75 * 0.25 / 4) =
+        ' Sqrt(0.09375) = 0.3061862. z takes off the continuity correction (1/4 + 1/4) / 2 = 0.25
+        ' and shifts by the margin, up for non-inferiority: (0.5 + 0.1 - 0.25) / 0.3061862 =
+        ' 1.1430952, down for superiority: (0.5 - 0.1 - 0.25) / 0.3061862 = 0.4898979. Cells:
+        ' look, n1, n2, successes, proportions, difference, error.
+        Dim report As String = RunFirstLook(procId, {1, 1, 1, 0, 1, 0, 0, 0}, {1, 1, 1, 1, 2, 2, 2, 2}, "0.5", "0.3", "100")
+        Assert.Contains("144310.750.250.50.306186217847897]", report)
+        Assert.Contains(z, report)
+    End Sub
+
+    ''' <summary>
+    ''' The one-proportion designs (525 GSOneProp, 526 GSOnePropNI) at a first look holding 1, 1,
+    ''' 1, 0, against the null proportion 0.5.
+    ''' </summary>
+    <Theory>
+    <InlineData(525)>
+    <InlineData(526)>
+    Public Sub OneProportionFirstLookReportsZOfTheObservedProportion(ByVal procId As Integer)
+        ' 3 successes of 4: p = 0.75, difference 0.25, error Sqrt(0.75 * 0.25 / 4) = 0.2165064,
+        ' z = 0.25 / 0.2165064 = 2 / Sqrt(3) = 1.1547005. Cells: look, n, successes, proportion,
+        ' (none), difference, error.
+        Dim report As String = RunFirstLook(procId, {1, 1, 1, 0}, Nothing, "0.7", "0.5", "100")
+        Assert.Contains("1430.7500.250.21650635094611]", report)
+        Assert.Contains("11.15470053837925", report)
+    End Sub
+
+    ''' <summary>
+    ''' The two-Poisson designs (528 GSTwoPoissons, 529 GSTwoPoissonsNI, 530 GSTwoPoissonsSM) at a
+    ''' first look holding the counts 2, 3, 1, 2 in group 1 and 1, 0, 2, 1 in group 2.
+    ''' </summary>
+    <Theory>
+    <InlineData(528)>
+    <InlineData(529)>
+    <InlineData(530)>
+    Public Sub TwoPoissonsFirstLookReportsZOfTheRateDifference(ByVal procId As Integer)
+        ' Rates 8/4 = 2 and 4/4 = 1, difference 1, error Sqrt(2/4 + 1/4) = 0.8660254, z =
+        ' 1 / 0.8660254 = 1.1547005. Cells: look, n1, n2, rates, difference, error.
+        Dim report As String = RunFirstLook(procId, {2, 3, 1, 2, 1, 0, 2, 1}, {1, 1, 1, 1, 2, 2, 2, 2}, "2", "1", "100")
+        Assert.Contains("1442110.866025403784439]", report)
+        Assert.Contains("11.15470053837925", report)
+    End Sub
+
+    ''' <summary>
+    ''' The one-Poisson designs (531 GSOnePoisson, 532 GSOnePoissonNI) at a first look holding the
+    ''' counts 2, 3, 1, 2, against the null rate 1.
+    ''' </summary>
+    <Theory>
+    <InlineData(531)>
+    <InlineData(532)>
+    Public Sub OnePoissonFirstLookReportsZAgainstTheNullRate(ByVal procId As Integer)
+        ' Rate 8/4 = 2, difference 1; the error under the null rate, Sqrt(1 / 4) = 0.5, gives z = 2.
+        ' The look's information 4 / 1 is 0.04 of 100. Cells: look, n, rate, (none), difference,
+        ' error; look, z, (none), fraction.
+        Dim report As String = RunFirstLook(procId, {2, 3, 1, 2}, Nothing, "2", "1", "100")
+        Assert.Contains("142010.5]", report)
+        Assert.Contains("1200.04]", report)
+    End Sub
+
 End Class
