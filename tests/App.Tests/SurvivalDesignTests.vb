@@ -1,27 +1,23 @@
 ''' <summary>
-''' The group-sequential non-inferiority design of two survival curves (procedure 510,
-''' GSTwoSurvNI, as PanelFrm dispatches it): the procedure window's panel giving two looks, the
-''' planned hazard rates, subjects, accrual and study time, and the data window holding the look
-''' times and each subject's group, event, entry and exit; the report window showing the design's
-''' maximum information and the first look's events, hazard rates, their difference and z.
+''' The group-sequential designs of survival (procedures 503, 510, 516, 534, 535, 536, as PanelFrm
+''' dispatches them): the procedure window's panel giving two looks, the planned hazard rates,
+''' subjects, accrual and study time, and the data window holding the look times and each
+''' subject's group, event, entry and exit; the report window showing the design's maximum
+''' information and the first look's events, hazard rates, their difference and z.
 ''' </summary>
 Public Class SurvivalDesignTests
 
-    <Fact>
-    Public Sub TwoSurvivalCurvesDesignReportsInformationAndFirstLookRates()
-        ' The plan: hazard 0.1 in both groups, 100 subjects a group entering evenly over 12
-        ' months (50 % accrued at mid-accrual), study end 24. A subject's chance of an event by the
-        ' end is P = 1 - (e^-1.2 - e^-2.4) / 1.2 = 0.8246031, so the maximum information of the
-        ' hazard difference is 1 / (2 * 0.1^2 / (100 P)) = 4123.015589. At the planned look, month
-        ' 12, all have entered and P(12) = 1 - (1 - e^-1.2) / 1.2 = 0.4176618: information 2088.309.
-        ' Look 1 at month 12 (the one look with data): group 1 enters at 0, 1, 2, 3 and leaves at
-        ' 4 (event), 20 (censored), 8 (event), 20 (censored): exposure to 12 is 4 + 11 + 6 + 9 = 30,
-        ' 2 events, rate 0.0666667; group 2 leaves at 6, 20, 10, 20: exposure 6 + 11 + 8 + 9 = 34,
-        ' rate 2 / 34 = 0.0588235. Difference 0.0078431, error Sqrt(2 / 30^2 + 2 / 34^2) = 0.0628675,
-        ' z = 0.1247566. The look's information 1 / (0.1^2 / 2 + 0.1^2 / 2) = 100 is 0.0242541 of
-        ' the maximum.
+    ''' <summary>
+    ''' Column 1 holds the look time 12; a row a subject: group (2), event (3), entry (4), exit (5).
+    ''' The slots the entries read: look times in column 1 (121), groups in 2 (126), events in 3
+    ''' (63), entry and exit in 4 and 5 (334, 335); 2 looks (54), 1 with data (337), design 1 with
+    ''' the upper alternative (64 = 1), spending function 1 (85), alpha and beta (70, 71), hazards
+    ''' 0.1 (69, 74), margin 0.05 (372), N 100 a group (116, 117), accrual 12 (342) with 50 % at
+    ''' mid-accrual (344), study time 24 (349), equal spacing (6 = 0), the brief report (315 = 1).
+    ''' Runs procId's entry as PanelFrm dispatches it and gives the report text.
+    ''' </summary>
+    Private Shared Function RunSurvivalDesign(ByVal procId As Integer) As String
         Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
-        ' Column 1 the look times; a row a subject: group (2), event (3), entry (4), exit (5).
         Dim subjects(,) As Double = {{1, 1, 0, 4}, {1, 0, 1, 20}, {1, 1, 2, 8}, {1, 0, 3, 20},
                                      {2, 1, 0, 6}, {2, 0, 1, 20}, {2, 1, 2, 10}, {2, 0, 3, 20}}
         grid.Sheet.SetValue(0, 0, 12.0)
@@ -32,11 +28,6 @@ Public Class SurvivalDesignTests
         Next
         ProcedureRun.OpenReportWindows()
 
-        ' The slots its entry reads: look times in column 1 (121), groups in 2 (126), events in 3
-        ' (63), entry and exit in 4 and 5 (334, 335); 2 looks (54), 1 with data (337), design 1
-        ' with the upper alternative (64 = 1), spending function 1 (85), alpha and beta (70, 71),
-        ' hazards (69, 74), margin (372), N (116, 117), accrual 12 (342) with 50 % at mid-accrual
-        ' (344), study time 24 (349), equal spacing (6 = 0), the brief report (315 = 1).
         Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(380)
         For Each textSlot As Integer In {5, 7, 8, 20, 21, 58, 59, 60, 61, 316, 317, 318, 319, 327, 328}
             panel.PanelObjects(textSlot).V(0) = ""
@@ -63,19 +54,87 @@ Public Class SurvivalDesignTests
         panel.PanelObjects(349).V(0) = "24"
         panel.PanelObjects(315).V(0) = 1
 
-        Dim procId As Integer = 510
-        Dim newProc As New ZENDEZO.GSTwoSurvNI
-        newProc.LoadGroupSequentialDesign(procId, panel.PanelObjects, panel)
+        Select Case procId
+            Case 503
+                Dim newProc As New ZENDEZO.GSTwoSurv
+                newProc.ComputeGroupSequential(procId, panel.PanelObjects, panel)
+            Case 510
+                Dim newProc As New ZENDEZO.GSTwoSurvNI
+                newProc.LoadGroupSequentialDesign(procId, panel.PanelObjects, panel)
+            Case 516
+                Dim newProc As New ZENDEZO.GSTwoSurvSM
+                newProc.LoadDesignFromPanel(procId, panel.PanelObjects, panel)
+            Case 534
+                Dim newProc As New ZENDEZO.GSOneSurv
+                newProc.LoadDesign(procId, panel.PanelObjects, panel)
+            Case 535
+                Dim newProc As New ZENDEZO.GSOneSurvNI
+                newProc.ComputeSurvivalDesign(procId, panel.PanelObjects, panel)
+            Case 536
+                Dim newProc As New ZENDEZO.GSOneSurvSM
+                newProc.SMBtn(procId, panel.PanelObjects, panel)
+        End Select
         GlobalSettings.IsProbabilityCalculated = False
+        Return GlobalSettings.LastOutputForm.TextControl1.Text
+    End Function
+
+    <Fact>
+    Public Sub TwoSurvivalCurvesDesignReportsInformationAndFirstLookRates()
+        ' The plan: hazard 0.1 in both groups, 100 subjects a group entering evenly over 12
+        ' months (50 % accrued at mid-accrual), study end 24. A subject's chance of an event by the
+        ' end is P = 1 - (e^-1.2 - e^-2.4) / 1.2 = 0.8246031, so the maximum information of the
+        ' hazard difference is 1 / (2 * 0.1^2 / (100 P)) = 4123.015589. At the planned look, month
+        ' 12, all have entered and P(12) = 1 - (1 - e^-1.2) / 1.2 = 0.4176618: information 2088.309.
+        ' Look 1 at month 12 (the one look with data): group 1 enters at 0, 1, 2, 3 and leaves at
+        ' 4 (event), 20 (censored), 8 (event), 20 (censored): exposure to 12 is 4 + 11 + 6 + 9 = 30,
+        ' 2 events, rate 0.0666667; group 2 leaves at 6, 20, 10, 20: exposure 6 + 11 + 8 + 9 = 34,
+        ' rate 2 / 34 = 0.0588235. Difference 0.0078431, error Sqrt(2 / 30^2 + 2 / 34^2) = 0.0628675,
+        ' z = 0.1247566. The look's information 1 / (0.1^2 / 2 + 0.1^2 / 2) = 100 is 0.0242541 of
+        ' the maximum.
+        Dim report As String = RunSurvivalDesign(510)
 
         ' Cells stand side by side (blank separators), unrounded. The look row: look, N1, N2,
         ' events 1 and 2, rates, difference, error. The stage row: look, z, ..., fraction.
-        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
         Assert.Contains("4123.01558907", report)
         Assert.Contains("2088.3092163008", report)
         Assert.Contains("144220.06666666666666670.05882352941176470.007843137254901960.0628675276", report)
         Assert.Contains("10.124756572310", report)
         Assert.Contains("0.024254092141", report)
+    End Sub
+
+    ''' <summary>
+    ''' The two-sample survival designs 503 (GSTwoSurv) and 516 (GSTwoSurvSM) read the same first
+    ''' look as 510: the same rates, difference, error and z.
+    ''' </summary>
+    <Theory>
+    <InlineData(503)>
+    <InlineData(516)>
+    Public Sub TwoSurvivalCurvesFirstLookReportsRatesAndZ(ByVal procId As Integer)
+        ' As worked out for 510: rates 2 / 30 and 2 / 34, difference 0.0078431, error 0.0628675,
+        ' z = 0.1247566, at 0.0242541 of the maximum information 4123.0156.
+        Dim report As String = RunSurvivalDesign(procId)
+        Assert.Contains("4123.01558907", report)
+        Assert.Contains("144220.06666666666666670.05882352941176470.007843137254901960.0628675276", report)
+        Assert.Contains("10.124756572310", report)
+    End Sub
+
+    ''' <summary>
+    ''' The one-sample survival designs (534 GSOneSurv, 535 GSOneSurvNI, 536 GSOneSurvSM) pool the
+    ''' eight subjects into one sample against the null hazard 0.1 (slot 74) and its margin 0.05.
+    ''' </summary>
+    <Theory>
+    <InlineData(534, "10.884930329778")>
+    <InlineData(535, "10.344578258389")>
+    <InlineData(536, "10.997444869669")>
+    Public Sub OneSurvivalCurveFirstLookReportsRateAgainstTheNullHazard(ByVal procId As Integer, ByVal probability As String)
+        ' Exposure to month 12: 30 + 34 = 64 with 4 events, rate 4 / 64 = 0.0625; against 0.1 the
+        ' difference is -0.0375 and the error Sqrt(0.0625 / 64) = 0.03125, so z = -1.2 and
+        ' P(Z > -1.2) = 0.8849303. Non-inferiority adds the margin: z = 0.0125 / 0.03125 = 0.4,
+        ' P = 0.3445783; superiority takes it off: z = -0.0875 / 0.03125 = -2.8, P = 0.9974449.
+        ' Cells: look, n, events, rate, (none), difference, error; look, probability.
+        Dim report As String = RunSurvivalDesign(procId)
+        Assert.Contains("1840.06250-0.03750.03125]", report)
+        Assert.Contains(probability, report)
     End Sub
 
 End Class
