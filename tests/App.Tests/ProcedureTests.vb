@@ -50,4 +50,64 @@ Public Class ProcedureTests
         Assert.Equal(0.067, result.Unequal.TprobUpper, 4)
     End Sub
 
+    ''' <summary>
+    ''' The t-tests against a margin (TTestMarginReport, as PanelFrm dispatches 410 TTestPairedSup,
+    ''' 411 TTest1NI, 412 TTest1Sup and 413 TTest1Eq): column 1 holds 5, 7, 6, 9, 8 and column 2
+    ''' 4, 5, 5, 6, 5; the panel gives the variable (16), the reference mean 5 or, paired, the
+    ''' second column (17), the first direction (2 = 0: higher is better), the margin 1 (45), alpha
+    ''' 0.05 (46), 95% limits (53), the descriptive statistics (21) and t-test (22) sections, the
+    ''' first entry of each number format list.
+    ''' </summary>
+    <Theory>
+    <InlineData(410, "120.4472135954999582.2360679774997940.0445046712500408]")>
+    <InlineData(411, "-120.7071067811865484.2426406871192840.00661779978184107]")>
+    <InlineData(412, "120.7071067811865481.4142135623730940.115099820540242]")>
+    <InlineData(413, "-120.7071067811865481.4142135623730940.884900179459758]")>
+    Public Sub MarginTTestReportsTheDifferenceAgainstItsBound(ByVal procId As Integer, ByVal testRow As String)
+        ' Column 1: mean 7, standard deviation Sqrt(10 / 4) = 1.5811388, error 0.7071068; against
+        ' the reference 5 the difference is 2 on 4 df. Non-inferiority tests it above -1:
+        ' t = 3 / 0.7071068 = 4.2426407, P(T > t) = 0.0066178; superiority above +1: t = 1.4142136,
+        ' P = 0.1150998; equivalence also below +1: P(T < 1.4142136) = 0.8849002. Paired, the
+        ' differences 1, 2, 1, 3, 3 have mean 2, deviation 1 and error 1 / Sqrt(5) = 0.4472136:
+        ' t = 1 / 0.4472136 = 2.2360680, P = 0.0445047. P(T > t) on 4 df is
+        ' 1/2 I(4 / (4 + t^2); 2, 1/2) (mpmath's betainc). Cells: bound, difference, error, t, df,
+        ' probability; the sample's row: n, mean, deviation, error, t(0.975; 4), limits.
+        Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
+        Dim first() As Double = {5, 7, 6, 9, 8}
+        Dim second() As Double = {4, 5, 5, 6, 5}
+        For row As Integer = 0 To 4
+            grid.Sheet.SetValue(row, 0, first(row))
+            grid.Sheet.SetValue(row, 1, second(row))
+        Next
+        ProcedureRun.OpenReportWindows()
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(80)
+        panel.PanelObjects(16).V(0) = "1"
+        panel.PanelObjects(17).V(0) = If(procId = 410, "2", "5")
+        panel.PanelObjects(45).V(0) = "1"
+        panel.PanelObjects(46).V(0) = "0.05"
+        panel.PanelObjects(53).V(0) = "95"
+        panel.PanelObjects(21).V(0) = 1
+        panel.PanelObjects(22).V(0) = 1
+
+        Select Case procId
+            Case 410
+                Dim newProc As New TTestPairedSup
+                newProc.RunAnalysis(procId, panel.PanelObjects, panel)
+            Case 411
+                Dim newProc As New TTest1NI
+                newProc.BuildReport(procId, panel.PanelObjects, panel)
+            Case 412
+                Dim newProc As New TTest1Sup
+                newProc.RunAnalysis(procId, panel.PanelObjects, panel)
+            Case 413
+                Dim newProc As New TTest1Eq
+                newProc.RunAnalysis(procId, panel.PanelObjects, panel)
+        End Select
+        GlobalSettings.IsProbabilityCalculated = False
+
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("571.581138830084190.7071067811865482.776445105197755.036756838522478.96324316147753]", report)
+        Assert.Contains(testRow, report)
+    End Sub
+
 End Class
