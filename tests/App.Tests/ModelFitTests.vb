@@ -2,7 +2,8 @@
 ''' The descriptive statistics (procedure 24, PanelLoader2): a column typed into the data window,
 ''' the procedure window's panel pointing at it, and the report window showing the column's count
 ''' of values (a blank cell left out), mean, median, standard deviation, interquartile range,
-''' minimum and maximum, for the whole column and for each group of a break column.
+''' minimum and maximum, for the whole column and for each group of a break column; and the curve
+''' fit of one model (procedure 394, FitReport) with its estimates and analysis of variance.
 ''' </summary>
 Public Class ModelFitTests
 
@@ -82,6 +83,64 @@ Public Class ModelFitTests
         ' Each row opens with its group's value, then its cells side by side as above.
         Assert.Contains("13221213", report)
         Assert.Contains("24772.581988897471615410", report)
+    End Sub
+
+    ''' <summary>
+    ''' The curve fit of one model (procedure 394, FitReport, as PanelFrm dispatches it): y in
+    ''' column 2 against x in column 1, the power-series class (45 = 1) with the x term alone
+    ''' (20), y untransformed (2 = 5), and the estimates and analysis-of-variance sections.
+    ''' </summary>
+    <Fact>
+    Public Sub CurveFitOfOneModelReportsLeastSquaresEstimatesAndAnova()
+        ' x = 1..6, y = 2.1, 3.9, 6.2, 7.8, 10.1, 12: mean x 3.5, mean y 42.1 / 6 = 7.0166667,
+        ' Sxx = 17.5, Sxy = 34.85, so the slope is 34.85 / 17.5 = 1.9914286 and the intercept
+        ' 7.0166667 - 3.5 * 1.9914286 = 0.0466667. The residuals 0.061905, -0.129524, 0.179048,
+        ' -0.212381, 0.096190, 0.004762 give SSE 0.1070476 on 4 df, MSE 0.0267619, and the slope's
+        ' error Sqrt(0.0267619 / 17.5) = 0.0391056: t = 50.92432. The model's sum of squares is
+        ' 1.9914286^2 * 17.5 = 69.4012857.
+        Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
+        Dim y() As Double = {2.1, 3.9, 6.2, 7.8, 10.1, 12}
+        For row As Integer = 0 To 5
+            grid.Sheet.SetValue(row, 0, CDbl(row + 1))
+            grid.Sheet.SetValue(row, 1, y(row))
+        Next
+        ProcedureRun.OpenReportWindows()
+
+        ' The slots its entry reads: y (1) and x (3), the search's lambda and its steps (46 to
+        ' 48), Nash's phi (49), the iteration limit (50), 95% limits (54), the percentiles (66), the
+        ' empty prediction-interval (67) and scale (71) texts, the estimates (53) and the analysis
+        ' of variance (61).
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(177)
+        panel.PanelObjects(1).V(0) = "2"
+        panel.PanelObjects(3).V(0) = "1"
+        panel.PanelObjects(2).V(0) = 5
+        panel.PanelObjects(45).V(0) = 1
+        panel.PanelObjects(20).V(0) = 1
+        panel.PanelObjects(46).V(0) = "0.01"
+        panel.PanelObjects(47).V(0) = "10"
+        panel.PanelObjects(48).V(0) = "0.1"
+        panel.PanelObjects(49).V(0) = "0"
+        panel.PanelObjects(50).V(0) = "100"
+        panel.PanelObjects(54).V(0) = "95"
+        panel.PanelObjects(66).V(0) = "50"
+        panel.PanelObjects(67).V(0) = ""
+        panel.PanelObjects(71).V(0) = ""
+        panel.PanelObjects(53).V(0) = 1
+        panel.PanelObjects(61).V(0) = 1
+
+        Dim procId As Integer = 394
+        Dim newProc As New FitReport
+        newProc.BuildReport(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        ' Cells stand side by side: the estimate, its error, limits, t and probability; the
+        ' analysis of variance rows: df, sum of squares, mean square.
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("0.0466666666666660.152294618399701", report)
+        Assert.Contains("1.991428571428570.039105647938226", report)
+        Assert.Contains("50.9243210743969", report)
+        Assert.Contains("169.401285714285769.4012857142857]", report)
+        Assert.Contains("40.1070476190476190.0267619047619047]", report)
     End Sub
 
 End Class
