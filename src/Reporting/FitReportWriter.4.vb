@@ -16,10 +16,10 @@ Partial Friend NotInheritable Class FitReportWriter
             ' Only indexes 1 to 4 get a Parm name here; any other index keeps whatever Parm it
             ' already had.
             Select Case boundIndex
-                Case 1 : .Parm = "b"
-                Case 2 : .Parm = "MAX"
-                Case 3 : .Parm = "d"
-                Case 4 : .Parm = "e"
+                Case 1 : .Parm = "A"
+                Case 2 : .Parm = "B"
+                Case 3 : .Parm = "C"
+                Case 4 : .Parm = "D"
             End Select
             .Parm0 = Trim(CStr(panels(nameRow).V(0)))
             Dim lowerText, startText, upperText As String
