@@ -164,40 +164,15 @@ Public Class GroupSequentialTests
     End Sub
 
     ''' <summary>
-    ''' A design whose first look holds data: the values typed into column 1 with stage 1 in
-    ''' column 2 and, for two-sample designs, the group in column 3; two equally spaced looks,
-    ''' design 1 (41 = 0) with the upper alternative (64 = 1), O'Brien-Fleming-type spending (85 =
-    ''' 1) of a one-sided alpha 0.025 (70), beta 0.1 (71), sigma 1 (114, 115), the short report
-    ''' (315 = 1), the planned values (69, 74) and N a group (116, 117), the level names (327, 328)
-    ''' empty, the margin 0.1 (336) of the designs of proportions and counts. Runs procId's entry
+    ''' A design whose first look holds data (ProcedureRun.FirstLookDesignPanel), the level names
+    ''' (327, 328) empty, the margin 0.1 (336) of the designs of proportions and counts. Runs procId's entry
     ''' as PanelFrm dispatches it, with the screen's units per inch that the start sets (the report
     ''' measures its headings by them), and gives the report text.
     ''' </summary>
     Private Shared Function RunFirstLook(ByVal procId As Integer, ByVal values() As Double, ByVal groups() As Double, ByVal planned1 As String, ByVal planned2 As String, ByVal n As String) As String
-        Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
-        For row As Integer = 0 To values.Length - 1
-            grid.Sheet.SetValue(row, 0, values(row))
-            grid.Sheet.SetValue(row, 1, 1.0)
-            If groups IsNot Nothing Then grid.Sheet.SetValue(row, 2, groups(row))
-        Next
-        ProcedureRun.OpenReportWindows()
-        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewDesignPanel()
-        panel.PanelObjects(126).V(0) = "3"
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.FirstLookDesignPanel(values, groups, planned1, planned2, n)
         panel.PanelObjects(327).V(0) = ""
         panel.PanelObjects(328).V(0) = ""
-        panel.PanelObjects(54).V(0) = 2
-        panel.PanelObjects(64).V(0) = 1
-        panel.PanelObjects(85).V(0) = 1
-        panel.PanelObjects(70).V(0) = "0.025"
-        panel.PanelObjects(71).V(0) = "0.1"
-        panel.PanelObjects(69).V(0) = planned1
-        panel.PanelObjects(74).V(0) = planned2
-        panel.PanelObjects(114).V(0) = "1"
-        panel.PanelObjects(115).V(0) = "1"
-        panel.PanelObjects(116).V(0) = n
-        panel.PanelObjects(117).V(0) = n
-        panel.PanelObjects(142).V(0) = "95"
-        panel.PanelObjects(315).V(0) = 1
         panel.PanelObjects(336).V(0) = "0.1"
 
         Dim unitsX As Single = GlobalSettings.CurrentUserInfo.ScreenTwipsPerInchX

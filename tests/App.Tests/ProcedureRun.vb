@@ -1,8 +1,8 @@
 ''' <summary>
 ''' The set-up the procedure, plot and data window tests share: what the start sets, with an empty
 ''' data window or a new data file, the report windows a run writes to, a procedure window's panel
-''' with every slot 0 (and a group-sequential design's, and the two-sample t test's with its data),
-''' and the plot defaults the start sets.
+''' with every slot 0 (and a group-sequential design's, one whose first look holds data, and the
+''' two-sample t test's with its data), and the plot defaults the start sets.
 ''' </summary>
 Friend Module ProcedureRun
 
@@ -122,5 +122,38 @@ Friend Module ProcedureRun
         GlobalSettings.TitleAlignment.ResetLines()
         GlobalSettings.PageDimension.FillSymbols()
     End Sub
+
+    ''' <summary>
+    ''' A group-sequential design whose first look holds data: the values typed into column 1 with
+    ''' stage 1 in column 2 and, for two-sample designs, the group in column 3 (126); two equally
+    ''' spaced looks, design 1 (41 = 0) with the upper alternative (64 = 1), O'Brien-Fleming-type
+    ''' spending (85 = 1) of a one-sided alpha 0.025 (70), beta 0.1 (71), sigma 1 (114, 115), the
+    ''' short report (315 = 1), the planned values (69, 74) and N a group (116, 117).
+    ''' </summary>
+    Friend Function FirstLookDesignPanel(ByVal values() As Double, ByVal groups() As Double, ByVal planned1 As String, ByVal planned2 As String, ByVal n As String) As ZENDEZO.PanelFrm
+        Dim grid As ZENDEZO.GrdFrm = StartWithEmptySheet()
+        For row As Integer = 0 To values.Length - 1
+            grid.Sheet.SetValue(row, 0, values(row))
+            grid.Sheet.SetValue(row, 1, 1.0)
+            If groups IsNot Nothing Then grid.Sheet.SetValue(row, 2, groups(row))
+        Next
+        OpenReportWindows()
+        Dim panel As ZENDEZO.PanelFrm = NewDesignPanel()
+        panel.PanelObjects(126).V(0) = "3"
+        panel.PanelObjects(54).V(0) = 2
+        panel.PanelObjects(64).V(0) = 1
+        panel.PanelObjects(85).V(0) = 1
+        panel.PanelObjects(70).V(0) = "0.025"
+        panel.PanelObjects(71).V(0) = "0.1"
+        panel.PanelObjects(69).V(0) = planned1
+        panel.PanelObjects(74).V(0) = planned2
+        panel.PanelObjects(114).V(0) = "1"
+        panel.PanelObjects(115).V(0) = "1"
+        panel.PanelObjects(116).V(0) = n
+        panel.PanelObjects(117).V(0) = n
+        panel.PanelObjects(142).V(0) = "95"
+        panel.PanelObjects(315).V(0) = 1
+        Return panel
+    End Function
 
 End Module
