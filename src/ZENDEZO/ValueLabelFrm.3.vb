@@ -13,7 +13,7 @@ Partial Public NotInheritable Class ValueLabelFrm
       ImageFactory.ScaleForm(Me, False)
       OrangeButton.Image = ImageFactory.ScaleImage(OrangeButton.Image, 1.0, True)
       CloseButton.Top -= 1
-      SecondButton.Top -= 1
+      SecondListButton.Top -= 1
       SaveButton.Top -= 1
       CancelButton().Top -= 1
       ResetButton.Top -= 1
@@ -24,7 +24,7 @@ Partial Public NotInheritable Class ValueLabelFrm
     ConfigureSpreadSheet()
   End Sub
 
-  Private Sub OnEditMenuClick(ByVal d As Object, ByVal e As System.EventArgs)
+  Private Sub OnEditMenuClick(ByVal d As Object, ByVal e As System.EventArgs) Handles HelpMenuItem.Click, ExportMenuItem.Click, FileMenuItem.Click, EditMenuItem.Click, ViewMenuItem.Click, ToolsMenuItem.Click
     If DataSpread.EditMode Then
       ' While a cell is being edited, clipboard and undo act on the cell editor's text, not on the
       ' sheet or its UndoManager.
@@ -66,7 +66,7 @@ Partial Public NotInheritable Class ValueLabelFrm
     End If
   End Sub
 
-  Private Sub OnContextMenuOpening(ByVal d As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+  Private Sub OnContextMenuOpening(ByVal d As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles OptionsMenu.Opening
     ' The cell editor has no range paste or redo, so those items and their separator are hidden in
     ' edit mode.
     If DataSpread.EditMode Then
@@ -96,7 +96,7 @@ Partial Public NotInheritable Class ValueLabelFrm
   ''' DialogResult is set before Close so the caller sees OK. Mode 0 applies the chosen source to
   ''' the variable; mode 1 only writes the grid back into the named list.
   ''' </summary>
-  Private Sub OnOkClick(ByVal d As Object, ByVal e As System.EventArgs)
+  Private Sub OnOkClick(ByVal d As Object, ByVal e As System.EventArgs) Handles SecondButton.Click
     DialogResult = DialogResult.OK
     Dim InfoString As String
     Dim FOut, LabList As String
@@ -117,7 +117,7 @@ Partial Public NotInheritable Class ValueLabelFrm
           If Not Trim(_filePath) = "" Then
             ' With this button checked, only the LabList part returned by SplitPath is stored, not
             ' the whole path.
-            If SecondRadioButton.Checked Then
+            If SecondOptionButton.Checked Then
               PathHelper.SplitPath(_filePath, FOut, LabList)
               InfoString = StringTable.ReadString(438580) & LabList & StringTable.ReadString(37224)
             Else
@@ -140,12 +140,12 @@ Partial Public NotInheritable Class ValueLabelFrm
     Close()
   End Sub
 
-  Private Sub OnCancelClick(ByVal d As Object, ByVal e As System.EventArgs)
+  Private Sub OnCancelClick(ByVal d As Object, ByVal e As System.EventArgs) Handles FirstButton.Click
     DialogResult = DialogResult.Cancel
     Close()
   End Sub
 
-  Private Sub OnInputSourceChanged(ByVal d As Object, ByVal e As System.EventArgs)
+  Private Sub OnInputSourceChanged(ByVal d As Object, ByVal e As System.EventArgs) Handles SecondRadioButton.CheckedChanged, FirstRadioButton.CheckedChanged, ThirdRadioButton.CheckedChanged
     ' CheckedChanged fires for the button being cleared as well as the one being set. Leaving
     ' SecondRadioButton saves the grid into _namedList before another source replaces the grid.
     If CType(d, RadioButton).Checked Then
@@ -180,18 +180,18 @@ Partial Public NotInheritable Class ValueLabelFrm
     End If
   End Sub
 
-  Private Sub OnEditorNotify(ByVal sender As Object, ByVal e As EditorNotifyEventArgs)
+  Private Sub OnEditorNotify(ByVal sender As Object, ByVal e As EditorNotifyEventArgs) Handles DataSpread.EditChange
     HelpMenuItem.Enabled = True
   End Sub
 
-  Private Sub OnEditStarted(ByVal d As Object, ByVal e As System.EventArgs)
+  Private Sub OnEditStarted(ByVal d As Object, ByVal e As System.EventArgs) Handles DataSpread.EditModeOn
     ' The editor gets the same menu as the sheet, so OnEditMenuClick serves both.
     DataSpread.EditingControl.ContextMenuStrip = OptionsMenu
     HelpMenuItem.Enabled = False
     FormatParser.SetArrowKeyHandling(CType(d, FarPoint.Win.Spread.FpSpread), CType(d, FarPoint.Win.Spread.FpSpread).ActiveSheet.ActiveCell.Value)
   End Sub
 
-  Private Sub OnSpreadLeave(ByVal d As Object, ByVal e As System.EventArgs)
+  Private Sub OnSpreadLeave(ByVal d As Object, ByVal e As System.EventArgs) Handles DataSpread.EditModeOff
     FormatParser.SetArrowKeyHandling(CType(d, FarPoint.Win.Spread.FpSpread), 0)
   End Sub
 
@@ -221,15 +221,15 @@ Partial Public NotInheritable Class ValueLabelFrm
     Return MyBase.ProcessCmdKey(msg, keyData)
   End Function
 
-  Private Sub OnEnableFocusRenderer(ByVal d As Object, ByVal e As System.EventArgs)
+  Private Sub OnEnableFocusRenderer(ByVal d As Object, ByVal e As System.EventArgs) Handles DataSpread.GotFocus
     DataSpread.FocusRenderer = AppHost.Forms.GetActiveForm().EnhancedFocusRenderer
   End Sub
 
-  Private Sub OnDisableFocusRenderer(ByVal d As Object, ByVal e As System.EventArgs)
+  Private Sub OnDisableFocusRenderer(ByVal d As Object, ByVal e As System.EventArgs) Handles DataSpread.LostFocus
     DataSpread.FocusRenderer = AppHost.Forms.GetActiveForm().SolidFocusRenderer
   End Sub
 
-  Private Sub OnSelectValueLabelClick(ByVal d As Object, ByVal e As System.EventArgs)
+  Private Sub OnSelectValueLabelClick(ByVal d As Object, ByVal e As System.EventArgs) Handles ApplyButton.Click
     Dim Cont As Boolean = True
     Dim VV As Integer = _valueLabelCount
     ' Confirmation is asked only when the grid already holds pairs. Answering No leaves the grid
@@ -265,7 +265,7 @@ Partial Public NotInheritable Class ValueLabelFrm
     End If
   End Sub
 
-  Private Sub OnImportLabelsClick(ByVal d As Object, ByVal e As System.EventArgs)
+  Private Sub OnImportLabelsClick(ByVal d As Object, ByVal e As System.EventArgs) Handles SixthButton.Click
     Dim Cont As Boolean = True
     If ProcDataHelpers.GetLastFilledRowInColumns(DataSheet(), 0, 1) > 0 Then
       If MessageBox.Show(StringTable.ReadString(484298), StringTable.ReadString(453166), MessageBoxButtons.YesNo, MessageBoxIcon.Warning) <> System.Windows.Forms.DialogResult.Yes Then Cont = False
@@ -309,7 +309,7 @@ Partial Public NotInheritable Class ValueLabelFrm
     End If
   End Sub
 
-  Private Sub OnAddLabelClick(ByVal d As Object, ByVal e As System.EventArgs)
+  Private Sub OnAddLabelClick(ByVal d As Object, ByVal e As System.EventArgs) Handles FifthButton.Click
     Dim LabelName As String
     Dim ActiveGrid As GrdFrm = AppHost.Forms.GetActiveForm()
     LabelName = LabelFormatter.GenerateUniqueLabelName()
@@ -327,7 +327,7 @@ Partial Public NotInheritable Class ValueLabelFrm
     End If
   End Sub
 
-  Private Sub OnEditLabelClick(ByVal d As Object, ByVal e As System.EventArgs)
+  Private Sub OnEditLabelClick(ByVal d As Object, ByVal e As System.EventArgs) Handles CloseButton.Click
     ' _indexOffset converts the list box index into the index expected by EditValueLabelList.
     EditValueLabelList(ItemList.SelectedIndex + _indexOffset)
   End Sub

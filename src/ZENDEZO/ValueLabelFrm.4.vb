@@ -7,7 +7,7 @@ Partial Public NotInheritable Class ValueLabelFrm
 
 #Region " Click "
 
-    Private Sub AddItemBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AddItemBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveButton.Click
 
         Dim NewValueLabel As String
         Dim ItemNum As Integer
@@ -37,7 +37,7 @@ Partial Public NotInheritable Class ValueLabelFrm
 
     End Sub
 
-    Private Sub RemoveBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RemoveBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelButton.Click
         Dim Caption As String
         Dim Msg As String
         Dim Response As DialogResult
@@ -109,7 +109,7 @@ Partial Public NotInheritable Class ValueLabelFrm
 
     End Sub
 
-    Private Sub RenameBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RenameBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SecondListButton.Click
         Dim ItemNum As Integer = ItemList.SelectedIndex + _indexOffset
         Dim Response As DialogResult
         Dim NVars As Integer = 0
@@ -178,7 +178,7 @@ Partial Public NotInheritable Class ValueLabelFrm
         End With
     End Sub
 
-    Private Sub DuplicateItemBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DuplicateItemBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResetButton.Click
 
         Dim NewValueLabel As String
         Dim FrmGrd As GrdFrm = AppHost.ActiveDataFactory.GetActiveForm()
@@ -204,18 +204,18 @@ Partial Public NotInheritable Class ValueLabelFrm
 
     End Sub
 
-    Private Sub EditBtn2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub EditBtn2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpButton.Click
         Dim ItemList As ListBox = ItemList
         LoadValueLabels(ItemList)
         ItemList = CType(ItemList, RenlevoControls.ListBoxNC)
         MasterEnableDisable()
     End Sub
 
-    Private Sub CloseBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CloseBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ItemList.DoubleClick
         SecondButton.PerformClick()
     End Sub
 
-    Private Sub ValueLabelLst_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ValueLabelLst_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ItemList.SelectedIndexChanged
         ' Labels start at index 1 in the label array. This test lets only list positions that map
         ' to index 1 or above show a label. No selection (-1) clears the coding sheet instead.
         If ItemList.SelectedIndex >= 1 - _indexOffset Then
@@ -231,7 +231,7 @@ Partial Public NotInheritable Class ValueLabelFrm
 
     End Sub
 
-    Private Sub OK_btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OK_btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ThirdButton.Click
 
         Dim WorkString As String = ""
         Try
@@ -252,7 +252,7 @@ Partial Public NotInheritable Class ValueLabelFrm
         End Try
     End Sub
 
-    Private Sub ViewFileBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ViewFileBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FourthButton.Click
         Dim ExePath As System.Text.StringBuilder
         Dim TempFile As System.IO.FileStream
         Dim TempFileName As String
@@ -282,7 +282,7 @@ Partial Public NotInheritable Class ValueLabelFrm
         End Try
     End Sub
 
-    Private Sub NewFilebtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub NewFilebtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EntryBox.Leave
         Dim WorkString As String
         WorkString = Trim(EntryBox.Text)
         ' The entry text is trimmed and compared without case, so reloading happens only on a real

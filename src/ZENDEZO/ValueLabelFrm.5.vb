@@ -226,12 +226,12 @@ Partial Public NotInheritable Class ValueLabelFrm
 		If AppHost.Forms.GetActiveForm().Worksheet.VariableCount >= 1 And ItemList.SelectedIndex >= 1 - _indexOffset Then
 			CloseButton.Enabled = True
 			SaveButton.Enabled = True
-			SecondButton.Enabled = True
+			SecondListButton.Enabled = True
 			CancelButton().Enabled = True
 		Else
 			CloseButton.Enabled = False
 			SaveButton.Enabled = False
-			SecondButton.Enabled = False
+			SecondListButton.Enabled = False
 			CancelButton().Enabled = False
 		End If
 	End Sub

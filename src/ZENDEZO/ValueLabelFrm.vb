@@ -172,7 +172,7 @@ Partial Public NotInheritable Class ValueLabelFrm
                     ' when that directory is empty.
                     If directoryPart <> "" Then
                         _filePath = labelText
-                        FirstRadioButton.Checked = True
+                        FirstOptionButton.Checked = True
                     Else
                         If GlobalSettings.CurrentFileInfoType.Directory <> "" Then
                             ' The parts are joined with the separator read from the string table.
@@ -180,7 +180,7 @@ Partial Public NotInheritable Class ValueLabelFrm
                         Else
                             _filePath = GlobalSettings.ImportFileFilter & StringTable.ReadString(163827) & fileName
                         End If
-                        SecondRadioButton.Checked = True
+                        SecondOptionButton.Checked = True
                     End If
                     EntryBox.Text = _filePath
                 Else

@@ -13,7 +13,7 @@ Partial Public NotInheritable Class VarSelFrm
 	Friend WithEvents ApplyMenuItem As System.Windows.Forms.ToolStripMenuItem
 	Private WithEvents SelectButton As RenlevoControls.ButtonNC
 
-	Private Sub FillValueArray(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub FillValueArray(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 		_isAddingVars = False
 		_isPreviewOpen = True
 		' Suffix texts are refreshed only for this filter option. Slots run from 1 to ColumnTotal,
@@ -28,7 +28,7 @@ Partial Public NotInheritable Class VarSelFrm
 	End Sub
 
 
-	Private Sub OnFormShown2(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnFormShown2(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Shown
 		' The form paints before the lists are filled.
 		Call Refresh()
 		System.Windows.Forms.Application.DoEvents()
@@ -75,7 +75,7 @@ Partial Public NotInheritable Class VarSelFrm
 
 
 
-	Private Sub OnFormClosing2(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs)
+	Private Sub OnFormClosing2(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 		' The result is built only on OK, while the settings below are saved on any close.
 		If Me.DialogResult = System.Windows.Forms.DialogResult.OK Then
 			Call BuildResult()
@@ -131,7 +131,7 @@ Partial Public NotInheritable Class VarSelFrm
 	End Sub
 
 
-	Private Sub OnFormResize2(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnFormResize2(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Resize
 		With MainSplitContainer
 			' _visibleRowCount holds the previous height. When the form shrinks with Panel1
 			' already at its minimum, Panel1 is fixed so Panel2 takes the change. Otherwise Panel2
@@ -153,25 +153,25 @@ Partial Public NotInheritable Class VarSelFrm
 	End Sub
 
 
-	Private Sub OnOkClicked(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnOkClicked(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SecondaryButton.Click
 		Me.DialogResult = System.Windows.Forms.DialogResult.OK
 		Me.Close()
 	End Sub
 
 
-	Private Sub OnCancelClicked(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnCancelClicked(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PrimaryButton.Click
 		Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
 		Me.Close()
 	End Sub
 
 
-	Private Sub OnListBoxEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnListBoxEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ApplyButton.Click
 		Call ClearList()
 		Dim focused As Boolean = SelectionListBox.Focus()
 	End Sub
 
 
-	Private Sub DrawPrimaryListItem(ByVal eventSender As Object, ByVal eventArgs As DrawItemEventArgs)
+	Private Sub DrawPrimaryListItem(ByVal eventSender As Object, ByVal eventArgs As DrawItemEventArgs) Handles SelectionListBox.DrawItem
 
 		If eventArgs.Index < 0 Then
 			Exit Sub

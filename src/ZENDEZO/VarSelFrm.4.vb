@@ -12,7 +12,7 @@ Partial Public NotInheritable Class VarSelFrm
 #Region "List events"
 
 
-    Private Sub ListSelectionChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ListSelectionChanged(ByVal sender As Object, ByVal e As EventArgs) Handles SelectionListBox.SelectedIndexChanged
 
         If IsInitialized Then
             ' Reset here so a recentring waits for a new deselect after this change.
@@ -29,7 +29,7 @@ Partial Public NotInheritable Class VarSelFrm
         End If
     End Sub
 
-    Private Sub OnActionButtonClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnActionButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles SelectionListBox.DoubleClick
 
         If IsInitialized Then
             FocusSelected()
@@ -38,7 +38,7 @@ Partial Public NotInheritable Class VarSelFrm
         End If
     End Sub
 
-    Private Sub OnZoomReset(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnZoomReset(ByVal sender As Object, ByVal e As EventArgs) Handles SelectionListBox.Resize
 
         If _isPreviewOpen Then
             RecalculatePaging(False)
@@ -51,7 +51,7 @@ Partial Public NotInheritable Class VarSelFrm
         End If
     End Sub
 
-    Private Sub DrawSecondaryListItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs)
+    Private Sub DrawSecondaryListItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles SecondaryListBox.DrawItem
 
 
         ' A negative index is drawn when the list is empty.
@@ -227,7 +227,7 @@ Partial Public NotInheritable Class VarSelFrm
 
     End Sub
 
-    Private Sub OnReloadClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnReloadClick(ByVal sender As Object, ByVal e As EventArgs) Handles SecondaryListBox.SelectedIndexChanged
 
         UpdateButtonLayout()
         UpdateButtonStates()
@@ -240,7 +240,7 @@ Partial Public NotInheritable Class VarSelFrm
     End Sub
 
 
-    Private Sub OnSubmitClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnSubmitClick(ByVal sender As Object, ByVal e As EventArgs) Handles SecondaryListBox.DoubleClick
 
         NextButton.PerformClick()
     End Sub
@@ -251,7 +251,7 @@ Partial Public NotInheritable Class VarSelFrm
         End If
     End Sub
 
-    Private Sub OnApplyClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnApplyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
         FocusSelected()
     End Sub
 
@@ -259,7 +259,7 @@ Partial Public NotInheritable Class VarSelFrm
 
 #Region "Buttons"
 
-    Private Sub SyncSpreadSelection(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SyncSpreadSelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectButton.Click
         Dim i As Integer
         Dim iCount As Integer
         Dim sS() As String
@@ -292,7 +292,7 @@ Partial Public NotInheritable Class VarSelFrm
         FocusSelected()
     End Sub
 
-    Private Sub OnMoveAllClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnMoveAllClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResetButton.Click
 
         ' Raised during the move so paints and selection events do not push half-moved state into
         ' the sheet. It is lowered before the button states are recomputed.
@@ -308,7 +308,7 @@ Partial Public NotInheritable Class VarSelFrm
         SecondaryListBox.TopIndex = SecondaryListBox.SelectedIndex
     End Sub
 
-    Private Sub OnMoveOneClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnMoveOneClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelButton.Click
 
         IsDisabled = True
         Dim lst As ListBox = SecondaryListBox
@@ -323,7 +323,7 @@ Partial Public NotInheritable Class VarSelFrm
         End If
     End Sub
 
-    Private Sub OnMoveLastClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnMoveLastClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpButton.Click
 
         IsDisabled = True
         Dim iInd As Integer
@@ -343,7 +343,7 @@ Partial Public NotInheritable Class VarSelFrm
         Next
     End Sub
 
-    Private Sub OnMoveTopClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnMoveTopClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BackButton.Click
 
         IsDisabled = True
         Dim lst As ListBox = SecondaryListBox
@@ -355,12 +355,12 @@ Partial Public NotInheritable Class VarSelFrm
         SecondaryListBox.TopIndex = SecondaryListBox.SelectedIndex
     End Sub
 
-    Private Sub OnToolbarApply(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnToolbarApply(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NextButton.Click
 
         RemoveSelected()
     End Sub
 
-    Private Sub OnZoomOutClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnZoomOutClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_Columns_Down.Click
 
         If _isPreviewOpen Then
             ' The column count stays between 1 and 15.
@@ -371,7 +371,7 @@ Partial Public NotInheritable Class VarSelFrm
         End If
     End Sub
 
-    Private Sub OnZoomInClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnZoomInClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewMenuItem.Click
 
         If _isPreviewOpen Then
             If _columnCount < 15 Then
@@ -381,7 +381,7 @@ Partial Public NotInheritable Class VarSelFrm
         End If
     End Sub
 
-    Private Sub OnClearFilterClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnClearFilterClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ApplyMenuItem.Click
 
         If _isPreviewOpen Then
             SelectionListBox.SelectedItems.Clear()
@@ -394,11 +394,11 @@ Partial Public NotInheritable Class VarSelFrm
 #Region "Menu related code"
 
 
-    Private Sub UpdateMenuChecks(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub UpdateMenuChecks(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileMenu.DropDownOpening
 
         If Not IsUpdating Then
             If _isInitialized Then
-                ExitMenuItem.Visible = False
+                Menu_View_ShowEmpty.Visible = False
                 If _hasFilters Then
                     OpenMenuItem.Checked = _canUndo
                 Else
@@ -406,10 +406,10 @@ Partial Public NotInheritable Class VarSelFrm
                 End If
             Else
                 OpenMenuItem.Visible = False
-                ExitMenuItem.Checked = Not _canRedo
+                Menu_View_ShowEmpty.Checked = Not _canRedo
             End If
         Else
-            ExitMenuItem.Visible = False
+            Menu_View_ShowEmpty.Visible = False
             OpenMenuItem.Visible = False
         End If
         If IsInitialized Then
@@ -432,13 +432,13 @@ Partial Public NotInheritable Class VarSelFrm
     End Sub
 
 
-    Private Sub OnMenuItemClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnMenuItemClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_View_ShowEmpty.Click, OpenMenuItem.Click, SaveMenuItem.Click, ExportMenuItem.Click, PrintMenuItem.Click, CloseMenuItem.Click, ExitMenuItem.Click
 
         Dim sName As String
         sName = CType(sender, ToolStripMenuItem).Name
 
         ' Items are matched by Name, so each name must be unique. The first match wins.
-        If sName = ExitMenuItem.Name Then
+        If sName = Menu_View_ShowEmpty.Name Then
             _canRedo = Not _canRedo
             RefreshVarList(True)
         ElseIf sName = OpenMenuItem.Name Then
@@ -469,27 +469,27 @@ Partial Public NotInheritable Class VarSelFrm
     End Sub
 
 
-    Private Sub UpdateButtonStates(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub UpdateButtonStates(ByVal sender As Object, ByVal e As EventArgs) Handles DropDownMenuItem.DropDownOpening
 
         With SecondaryListBox
-            PrintMenuItem.Enabled = .SelectedItems.Count > 0
-            SaveMenuItem.Enabled = .SelectedItems.Count > 0
-            OpenMenuItem.Enabled = .SelectedItems.Count > 0
-            CloseMenuItem.Enabled = .SelectedItems.Count > 0
+            Menu_Edit_Clear.Enabled = .SelectedItems.Count > 0
+            Menu_Edit_ClearAll.Enabled = .SelectedItems.Count > 0
+            Menu_Edit_Sort123.Enabled = .SelectedItems.Count > 0
+            Menu_Edit_SortABC.Enabled = .SelectedItems.Count > 0
             ' Select-all is disabled when every item is already selected, and also when the list
             ' is empty.
-            ExportMenuItem.Enabled = Not (.SelectedItems.Count = .Items.Count)
+            Menu_Edit_SelectAll.Enabled = Not (.SelectedItems.Count = .Items.Count)
         End With
     End Sub
 
-    Private Sub OnContextMenuClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnContextMenuClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_Edit_SelectAll.Click, Menu_Edit_Clear.Click, Menu_Edit_ClearAll.Click, Menu_Edit_Sort123.Click, Menu_Edit_SortABC.Click
 
         Dim iCount As Integer
         Dim iIndex As Integer
         Dim sItem As String
         Dim sName As String = CType(sender, ToolStripMenuItem).Name
 
-        If sName = ExportMenuItem.Name Then
+        If sName = Menu_Edit_SelectAll.Name Then
             SelectAllItems()
             ' Lets pending paints run first, because painting a selected item adds its column to
             ' the sheet. Clearing afterwards leaves only the columns picked below.
@@ -516,18 +516,18 @@ Partial Public NotInheritable Class VarSelFrm
                 End If
             End With
             UpdateButtonStates()
-        ElseIf sName = PrintMenuItem.Name Then
+        ElseIf sName = Menu_Edit_Clear.Name Then
             RemoveSelected()
-        ElseIf sName = SaveMenuItem.Name Then
+        ElseIf sName = Menu_Edit_ClearAll.Name Then
             ClearList()
             SelectionListBox.Focus()
-        ElseIf sName = OpenMenuItem.Name Then
+        ElseIf sName = Menu_Edit_Sort123.Name Then
             ' Set during the sort so repaints do not reselect sheet columns.
             IsDisabled = True
             SortItems(False)
             IsDisabled = False
             UpdateButtonStates()
-        ElseIf sName = CloseMenuItem.Name Then
+        ElseIf sName = Menu_Edit_SortABC.Name Then
             IsDisabled = True
             SortItems(True)
             IsDisabled = False

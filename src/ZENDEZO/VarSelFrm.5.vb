@@ -12,7 +12,7 @@ Partial Public NotInheritable Class VarSelFrm
 	'number of rows in spread
 #End Region
 #Region "Form Code"
-	Private Sub OnViewModeChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnViewModeChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ViewMenu.DropDownOpening
 		If IsInitialized Then
 
 			ZoomMenuItem.Checked = Not GlobalSettings.ShowZeroValues
@@ -38,7 +38,7 @@ Partial Public NotInheritable Class VarSelFrm
 
 	End Sub
 	'Changes the selected view option
-	Private Sub OnMenuItemClicked(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnMenuItemClicked(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ZoomMenuItem.Click, HelpMenuItem.Click, SecondaryMenuItem.Click, TertiaryMenuItem.Click
 		Dim vname As String
 		vname = CType(eventSender, System.Windows.Forms.ToolStripMenuItem).Name
 		' Items are matched by Name, so each menu item needs a distinct Name.
@@ -56,7 +56,7 @@ Partial Public NotInheritable Class VarSelFrm
 		End If
 	End Sub
 
-	Private Sub OnSelectAllClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnSelectAllClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles FirstButton.MouseEnter
 		Dim button As ButtonNC = FirstButton
 		Dim panel As PanelCurvedNC = SecondaryCurvedPanel
 		' The styled controls are written back through the setters. Select and deselect handlers
@@ -66,7 +66,7 @@ Partial Public NotInheritable Class VarSelFrm
 		FirstButton = button
 	End Sub
 
-	Private Sub OnDeselectAllClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnDeselectAllClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles FirstButton.MouseLeave
 		Dim button As ButtonNC = FirstButton
 		Dim panel As PanelCurvedNC = SecondaryCurvedPanel
 		ApplyToggleStyle(button, panel, False)
@@ -74,14 +74,14 @@ Partial Public NotInheritable Class VarSelFrm
 		FirstButton = button
 	End Sub
 
-	Private Sub OnDeselectMouseClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+	Private Sub OnDeselectMouseClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles FirstButton.MouseClick
 		If eventArgs.Button = System.Windows.Forms.MouseButtons.Left Then
 			' Only the left button reacts. Deselect expands the panel and select collapses it.
 			SetPanelCollapsed(False)
 		End If
 	End Sub
 
-	Private Sub OnDeselectKeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+	Private Sub OnDeselectKeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles FirstButton.KeyDown
 		' KeyData is compared exactly, so Space or Enter pressed with a modifier is not treated as
 		' a click.
 		If (eventArgs.KeyData = System.Windows.Forms.Keys.Space) Or (eventArgs.KeyData = System.Windows.Forms.Keys.Enter) Then
@@ -89,7 +89,7 @@ Partial Public NotInheritable Class VarSelFrm
 		End If
 	End Sub
 
-	Private Sub OnSelectAllTargetClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnSelectAllTargetClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SecondButton.MouseEnter
 		Dim button As ButtonNC = SecondButton
 		Dim panel As PanelCurvedNC = CurvedPanel
 		ApplyToggleStyle(button, panel, True)
@@ -97,7 +97,7 @@ Partial Public NotInheritable Class VarSelFrm
 		SecondButton = button
 	End Sub
 
-	Private Sub OnDeselectAllTargetClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnDeselectAllTargetClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SecondButton.MouseLeave
 		Dim button As ButtonNC = SecondButton
 		Dim panel As PanelCurvedNC = CurvedPanel
 		ApplyToggleStyle(button, panel, False)
@@ -105,13 +105,13 @@ Partial Public NotInheritable Class VarSelFrm
 		SecondButton = button
 	End Sub
 
-	Private Sub OnSelectMouseClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+	Private Sub OnSelectMouseClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles SecondButton.MouseClick
 		If eventArgs.Button = System.Windows.Forms.MouseButtons.Left Then
 			SetPanelCollapsed(True)
 		End If
 	End Sub
 
-	Private Sub OnSelectKeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs)
+	Private Sub OnSelectKeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles SecondButton.KeyDown
 		If (eventArgs.KeyData = System.Windows.Forms.Keys.Space) Or (eventArgs.KeyData = System.Windows.Forms.Keys.Enter) Then
 			OnSelectMouseClick(eventSender, New System.Windows.Forms.MouseEventArgs(System.Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
 		End If

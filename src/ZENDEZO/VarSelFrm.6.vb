@@ -481,7 +481,7 @@ Partial Public NotInheritable Class VarSelFrm
             ' the count below the cap of 15 and some needed columns not yet shown.
             FileMenuStrip.Enabled = _columnCount > 1 And ColumnsNeeded > 1
             EditMenuStrip.Enabled = _columnCount < 15 And ColumnsShown < ColumnsNeeded
-            HelpMenuItem.Enabled = _columnCount > 1 And ColumnsNeeded > 1
+            Menu_Columns_Down.Enabled = _columnCount > 1 And ColumnsNeeded > 1
             ViewMenuItem.Enabled = _columnCount < 15 And ColumnsShown < ColumnsNeeded
 
             ' Shrinks the stored count so it never exceeds what the current item count can fill.

@@ -20,11 +20,11 @@ Partial Class VarSelFrm
         Me.MainMenu = New System.Windows.Forms.MenuStrip()
         Me.ApplyMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.FileMenuStrip = New System.Windows.Forms.MenuStrip()
-        Me.HelpMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Columns_Down = New System.Windows.Forms.ToolStripMenuItem()
         Me.EditMenuStrip = New System.Windows.Forms.MenuStrip()
         Me.MainMenuStrip = New System.Windows.Forms.MenuStrip()
         Me.FileMenu = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ExitMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_View_ShowEmpty = New System.Windows.Forms.ToolStripMenuItem()
         Me.OpenMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SaveMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ExportMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -52,13 +52,13 @@ Partial Class VarSelFrm
         Me.LegendPanel = New RenlevoControls.PanelNC()
         Me.ToolbarMenuStrip = New System.Windows.Forms.MenuStrip()
         Me.DropDownMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ExportMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Edit_SelectAll = New System.Windows.Forms.ToolStripMenuItem()
         Me.ExportSeparator = New System.Windows.Forms.ToolStripSeparator()
-        Me.PrintMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.SaveMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Edit_Clear = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Edit_ClearAll = New System.Windows.Forms.ToolStripMenuItem()
         Me.SaveSeparator = New System.Windows.Forms.ToolStripSeparator()
-        Me.OpenMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.CloseMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Edit_Sort123 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Menu_Edit_SortABC = New System.Windows.Forms.ToolStripMenuItem()
         Me.StatusLabel = New RenlevoControls.LabelNC()
         Me.MainPanel = New RenlevoControls.PanelNC()
         Me.CurvedPanel = New RenlevoControls.PanelCurvedNC()
@@ -73,6 +73,7 @@ Partial Class VarSelFrm
         Me.PrimaryButton = New RenlevoControls.ButtonNC()
         Me.ContextMenuStrip = New System.Windows.Forms.MenuStrip()
         Me.ViewMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.HelpMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ZoomMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.PrimarySeparator = New System.Windows.Forms.ToolStripSeparator()
         Me.SecondaryMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -278,7 +279,7 @@ Partial Class VarSelFrm
         Me.FileMenuStrip.Dock = System.Windows.Forms.DockStyle.Right
         Me.FileMenuStrip.Font = New System.Drawing.Font("Arial", 7.6!)
         Me.FileMenuStrip.ImageScalingSize = New System.Drawing.Size(20, 20)
-        Me.FileMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.HelpMenuItem})
+        Me.FileMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Columns_Down})
         Me.FileMenuStrip.LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.HorizontalStackWithOverflow
         Me.FileMenuStrip.Location = New System.Drawing.Point(507, 2)
         Me.FileMenuStrip.Name = "menu_SelectVariables"
@@ -289,13 +290,13 @@ Partial Class VarSelFrm
         Me.HelpToolTip.SetToolTip(Me.FileMenuStrip, "Allows the user to copy the variable selected in the Available box to the selected" & _
                 " variable list.")
         '
-        'HelpMenuItem
+        'Menu_Columns_Down
         '
-        Me.HelpMenuItem.Image = Reporting.ImageResources.Columns_Down
-        Me.HelpMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.HelpMenuItem.Name = "mnu_AddSelected"
-        Me.HelpMenuItem.Padding = New System.Windows.Forms.Padding(0)
-        Me.HelpMenuItem.Size = New System.Drawing.Size(29, 22)
+        Me.Menu_Columns_Down.Image = Reporting.ImageResources.Columns_Down
+        Me.Menu_Columns_Down.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.Menu_Columns_Down.Name = "mnu_AddSelected"
+        Me.Menu_Columns_Down.Padding = New System.Windows.Forms.Padding(0)
+        Me.Menu_Columns_Down.Size = New System.Drawing.Size(29, 22)
         '
         'EditMenuStrip
         '
@@ -341,7 +342,7 @@ Partial Class VarSelFrm
         '
         'FileMenu
         '
-        Me.FileMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ExitMenuItem, Me.OpenMenuItem, Me.SaveMenuItem, Me.ExportMenuItem, Me.PrintMenuItem, Me.MenuSeparator, Me.CloseMenuItem, Me.ExitMenuItem})
+        Me.FileMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_View_ShowEmpty, Me.OpenMenuItem, Me.SaveMenuItem, Me.ExportMenuItem, Me.PrintMenuItem, Me.MenuSeparator, Me.CloseMenuItem, Me.ExitMenuItem})
         Me.FileMenu.ForeColor = System.Drawing.Color.FromArgb(CType(CType(48, Byte), Integer), CType(CType(82, Byte), Integer), CType(CType(124, Byte), Integer))
         Me.FileMenu.Image = Reporting.ImageResources.Arrow_Menu
         Me.FileMenu.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -351,12 +352,12 @@ Partial Class VarSelFrm
         Me.FileMenu.Text = "Sort By"
         Me.FileMenu.TextImageRelation = System.Windows.Forms.TextImageRelation.TextBeforeImage
         '
-        'ExitMenuItem (first)
+        'Menu_View_ShowEmpty
         '
-        Me.ExitMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.ExitMenuItem.Name = "ToolStripMenuItem4"
-        Me.ExitMenuItem.Size = New System.Drawing.Size(290, 24)
-        Me.ExitMenuItem.Text = "New"
+        Me.Menu_View_ShowEmpty.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.Menu_View_ShowEmpty.Name = "ToolStripMenuItem4"
+        Me.Menu_View_ShowEmpty.Size = New System.Drawing.Size(290, 24)
+        Me.Menu_View_ShowEmpty.Text = "New"
         '
         'OpenMenuItem
         '
@@ -668,7 +669,7 @@ Partial Class VarSelFrm
         '
         'DropDownMenuItem
         '
-        Me.DropDownMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ExportMenuItem, Me.ExportSeparator, Me.PrintMenuItem, Me.SaveMenuItem, Me.SaveSeparator, Me.OpenMenuItem, Me.CloseMenuItem})
+        Me.DropDownMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Edit_SelectAll, Me.ExportSeparator, Me.Menu_Edit_Clear, Me.Menu_Edit_ClearAll, Me.SaveSeparator, Me.Menu_Edit_Sort123, Me.Menu_Edit_SortABC})
         Me.DropDownMenuItem.ForeColor = System.Drawing.Color.FromArgb(CType(CType(48, Byte), Integer), CType(CType(82, Byte), Integer), CType(CType(124, Byte), Integer))
         Me.DropDownMenuItem.Image = Reporting.ImageResources.Arrow_Menu
         Me.DropDownMenuItem.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -678,13 +679,13 @@ Partial Class VarSelFrm
         Me.DropDownMenuItem.Text = "Spreadsheet"
         Me.DropDownMenuItem.TextImageRelation = System.Windows.Forms.TextImageRelation.TextBeforeImage
         '
-        'ExportMenuItem (drop-down)
+        'Menu_Edit_SelectAll
         '
-        Me.ExportMenuItem.Image = Reporting.ImageResources.Select_All
-        Me.ExportMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.ExportMenuItem.Name = "mnu_SortVarList"
-        Me.ExportMenuItem.Size = New System.Drawing.Size(286, 26)
-        Me.ExportMenuItem.Text = "Reset to the order data was imported"
+        Me.Menu_Edit_SelectAll.Image = Reporting.ImageResources.Select_All
+        Me.Menu_Edit_SelectAll.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.Menu_Edit_SelectAll.Name = "mnu_SortVarList"
+        Me.Menu_Edit_SelectAll.Size = New System.Drawing.Size(286, 26)
+        Me.Menu_Edit_SelectAll.Text = "Reset to the order data was imported"
         '
         'ExportSeparator
         '
@@ -692,21 +693,21 @@ Partial Class VarSelFrm
         Me.ExportSeparator.Name = "mnu_VarBySort"
         Me.ExportSeparator.Size = New System.Drawing.Size(283, 6)
         '
-        'PrintMenuItem (drop-down)
+        'Menu_Edit_Clear
         '
-        Me.PrintMenuItem.Image = Reporting.ImageResources.Variable_Delete
-        Me.PrintMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.PrintMenuItem.Name = "mnu_VarByAlpha"
-        Me.PrintMenuItem.Size = New System.Drawing.Size(286, 26)
-        Me.PrintMenuItem.Text = "Numeric Row Order"
+        Me.Menu_Edit_Clear.Image = Reporting.ImageResources.Variable_Delete
+        Me.Menu_Edit_Clear.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.Menu_Edit_Clear.Name = "mnu_VarByAlpha"
+        Me.Menu_Edit_Clear.Size = New System.Drawing.Size(286, 26)
+        Me.Menu_Edit_Clear.Text = "Numeric Row Order"
         '
-        'SaveMenuItem (drop-down)
+        'Menu_Edit_ClearAll
         '
-        Me.SaveMenuItem.Image = Reporting.ImageResources.Delete_All
-        Me.SaveMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.SaveMenuItem.Name = "MnuSortAllVars"
-        Me.SaveMenuItem.Size = New System.Drawing.Size(286, 26)
-        Me.SaveMenuItem.Text = "Revert To Original Order"
+        Me.Menu_Edit_ClearAll.Image = Reporting.ImageResources.Delete_All
+        Me.Menu_Edit_ClearAll.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.Menu_Edit_ClearAll.Name = "MnuSortAllVars"
+        Me.Menu_Edit_ClearAll.Size = New System.Drawing.Size(286, 26)
+        Me.Menu_Edit_ClearAll.Text = "Revert To Original Order"
         '
         'SaveSeparator
         '
@@ -714,21 +715,21 @@ Partial Class VarSelFrm
         Me.SaveSeparator.Name = "VarNames_SortReverse"
         Me.SaveSeparator.Size = New System.Drawing.Size(283, 6)
         '
-        'OpenMenuItem (drop-down)
+        'Menu_Edit_Sort123
         '
-        Me.OpenMenuItem.Image = Reporting.ImageResources.VarName_SortNum
-        Me.OpenMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.OpenMenuItem.Name = "ToolStripMenuItem18"
-        Me.OpenMenuItem.Size = New System.Drawing.Size(286, 26)
-        Me.OpenMenuItem.Text = "Revert To Original Order"
+        Me.Menu_Edit_Sort123.Image = Reporting.ImageResources.VarName_SortNum
+        Me.Menu_Edit_Sort123.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.Menu_Edit_Sort123.Name = "ToolStripMenuItem18"
+        Me.Menu_Edit_Sort123.Size = New System.Drawing.Size(286, 26)
+        Me.Menu_Edit_Sort123.Text = "Revert To Original Order"
         '
-        'CloseMenuItem (drop-down)
+        'Menu_Edit_SortABC
         '
-        Me.CloseMenuItem.Image = Reporting.ImageResources.VarName_Sort
-        Me.CloseMenuItem.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
-        Me.CloseMenuItem.Name = Reporting.StringTable.ReadString(491281)
-        Me.CloseMenuItem.Size = New System.Drawing.Size(286, 26)
-        Me.CloseMenuItem.Text = "Copy As"
+        Me.Menu_Edit_SortABC.Image = Reporting.ImageResources.VarName_Sort
+        Me.Menu_Edit_SortABC.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.Menu_Edit_SortABC.Name = Reporting.StringTable.ReadString(491281)
+        Me.Menu_Edit_SortABC.Size = New System.Drawing.Size(286, 26)
+        Me.Menu_Edit_SortABC.Text = "Copy As"
         '
         'StatusLabel
         '
@@ -1051,11 +1052,6 @@ Partial Class VarSelFrm
         Me.OptionsPanel.PerformLayout()
         Me.ContextMenuStrip.ResumeLayout(False)
         Me.ContextMenuStrip.PerformLayout()
-        '
-        'ViewMenuItem
-        '
-        Me.ViewMenu.DropDownItems.Add(Me.ViewMenuItem)
-        Me.ViewMenuItem.Name = "ViewMenuItem"
         Me.ResumeLayout(False)
 
     End Sub
