@@ -78,13 +78,13 @@ Partial Public NotInheritable Class FilterEditFrmNew
         OptionsListBox.Tag = 721
         ApplyButton.Tag = 746
         Button14.Tag = 746
-        SaveButton.Tag = 747
+        SaveButton2.Tag = 747
         Button15.Tag = 747
         _selectedItem = StringTable.ReadString(397138)
         HeadingUnderline.LabelText = StringTable.ReadString(397175)
         Label4.Text = StringTable.ReadString(397214)
         Button16.Visible = False
-        CloseButton.Visible = False
+        CloseButton2.Visible = False
         Button13.Visible = False
         MainMenu.Visible = False
         ResultPanel.Visible = False
@@ -98,7 +98,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
         StatusLabel.Top -= TopDiff
         OptionsListBox.Top -= TopDiff
         ApplyButton.Top -= TopDiff
-        SaveButton.Top -= TopDiff
+        SaveButton2.Top -= TopDiff
         ResetButton.Top -= TopDiff
         ContentPanel.Top -= TopDiff
         _isValidated = True
@@ -135,20 +135,20 @@ Partial Public NotInheritable Class FilterEditFrmNew
         ' RefreshConditionList makes in code.
         _isEditing = False
 
-        ActionButton.Image = ImageFactory.ScaleImage(ActionButton.Image, 0.7, True)
-        ApplyButton.Image = ActionButton.Image
+        ActionButton2.Image = ImageFactory.ScaleImage(ActionButton2.Image, 0.7, True)
+        ApplyButton2.Image = ActionButton2.Image
 
         If GlobalSettings.CurrentUserInfo.IsScaled Then
             ImageFactory.PromptThemeForm(Me, False)
             MainSplitContainer.SplitterDistance = ImageFactory.PromptResizeSplitLocations(MainSplitContainer.SplitterDistance)
             HighlightButton.Image = ImageFactory.ScaleImage(HighlightButton.Image, 1, True)
             BtnVideo.Image = ImageFactory.ScaleImage(BtnVideo.Image, 1, True)
-            CancelButton.Image = ImageFactory.ScaleImage(CancelButton.Image, 1, True)
+            CancelButton2.Image = ImageFactory.ScaleImage(CancelButton2.Image, 1, True)
             OkButton.Image = ImageFactory.ScaleImage(OkButton.Image, 1, True)
-            ActionButton.Height = ValueComboBox.Height + 2
-            ApplyButton.Height = ActionButton.Height
-            ActionButton.Width = ActionButton.Height
-            ApplyButton.Width = ActionButton.Width
+            ActionButton2.Height = ValueComboBox.Height + 2
+            ApplyButton2.Height = ActionButton2.Height
+            ActionButton2.Width = ActionButton2.Height
+            ApplyButton2.Width = ActionButton2.Width
         End If
 
         RefreshConditionList()
@@ -179,22 +179,22 @@ TryAgain:
         FilterEvaluator.BuildStatement(_filterType)
     End Sub
 
-    Private Sub OnOkClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnOkClick(ByVal sender As Object, ByVal e As EventArgs) Handles CancelButton.Click
         DialogResult = DialogResult.OK
         Close()
     End Sub
 
-    Private Sub OnCancelClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnCancelClick(ByVal sender As Object, ByVal e As EventArgs) Handles ActionButton.Click
         DialogResult = DialogResult.Cancel
         Close()
     End Sub
 
-    Private Sub OnHelpVideoClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnHelpVideoClick(ByVal sender As Object, ByVal e As EventArgs) Handles BtnVideo.Click, MenuHelpVideo.Click
         Dim HelpPage As String = StringTable.ReadString(397325)
         HelpLauncher.OpenHelpTopic(HelpPage, 0)
     End Sub
 
-    Private Sub OnClearClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnClearClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem2.Click
         Dim ContinueOpen As Boolean = True
         If _filterType.NumConditions > 0 Then
             If MessageBox.Show(StringTable.ReadString(397342), StringTable.ReadString(397550), MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) <> DialogResult.Yes Then
@@ -212,7 +212,7 @@ TryAgain:
         End If
     End Sub
 
-    Private Sub OnRemoveConditionClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnRemoveConditionClick(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem3.Click
 
         ' Writes the working filter to a file and leaves the dialog's conditions as they are.
         FilterEvaluator.SaveFilterFile(_filterType)
@@ -280,7 +280,7 @@ TryAgain:
         UpdateButtonStates()
     End Sub
 
-    Private Sub OnConditionSelected(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnConditionSelected(ByVal sender As Object, ByVal e As EventArgs) Handles OptionsListBox.SelectedIndexChanged
         ' _isFilterLoaded blocks re-entry while loading a condition fires selection events of its
         ' own.
         If _isEditing And Not _isFilterLoaded Then
@@ -301,7 +301,7 @@ TryAgain:
         End If
     End Sub
 
-    Private Sub OnCombineTypeChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnCombineTypeChanged(ByVal sender As Object, ByVal e As EventArgs) Handles FirstRadioButton.CheckedChanged, SecondRadioButton.CheckedChanged
         If _isEditing Then
             If CType(sender, RadioButton).Checked Then
                 UpdateCombineType()

@@ -12,7 +12,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
     ''' Close/13 adds List. With _isValidated set, the column at _variableCount is used without
     ''' prompting. Otherwise a cancelled variable pick exits before anything is added.
     ''' </summary>
-    Private Sub AddConditionClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub AddConditionClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ApplyButton.Click, SaveButton2.Click, CloseButton2.Click, Button13.Click, Button14.Click, Button15.Click
         Dim VarNum As Integer
         Dim FormRes As DialogResult
         Dim ClickedButton As String = ""
@@ -34,7 +34,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
                                                  GlobalSettings.ColumnNames(VarNum))
                 End If
 
-            Case (SaveButton).Name, (Button15).Name
+            Case (SaveButton2).Name, (Button15).Name
                 If _isValidated Then
                     FilterEvaluator.AddCondition(_filterType, AppEnums.ConditionKind.Range,
                                                  GlobalSettings.ColumnNames(_variableCount))
@@ -48,7 +48,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
                                                  GlobalSettings.ColumnNames(VarNum))
                 End If
 
-            Case (CloseButton).Name, (Button13).Name
+            Case (CloseButton2).Name, (Button13).Name
                 ' With a validated variable, no List condition is added.
                 If _isValidated Then
                     Exit Sub
@@ -77,20 +77,20 @@ Partial Public NotInheritable Class FilterEditFrmNew
         Select Case ClickedButton
             Case (ApplyButton).Name
                 Dim aTemp = CheckedItemsList.Focus()
-            Case (SaveButton).Name
+            Case (SaveButton2).Name
                 Dim aTemp = ValueComboBox.Focus()
-            Case (CloseButton).Name
+            Case (CloseButton2).Name
                 Dim aTemp = NotesBox.Focus()
         End Select
     End Sub
-    Private Sub TriggerSelectClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TriggerSelectClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnImportFilter.Click
         Me.MenuItem2.PerformClick()
     End Sub
 
 #End Region
 #Region " Delete Condition "
 
-    Private Sub DeleteConditionClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DeleteConditionClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ResetButton.Click
         RemoveCondition(_activeConditionIndex, True)
     End Sub
 
@@ -168,7 +168,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
                     If (Me.OptionRadioButton).Checked Then
                         .RangeCombineType = AppEnums.CombineType.[And]
 
-                    ElseIf (Me.SecondRadioButton).Checked Then
+                    ElseIf (Me.SecondRadioButton2).Checked Then
                         .RangeCombineType = AppEnums.CombineType.[Or]
                     Else
                         ' With neither radio checked, the combine type is stored as Custom.
@@ -258,15 +258,15 @@ Partial Public NotInheritable Class FilterEditFrmNew
                     Select Case .RangeCombineType
                         Case AppEnums.CombineType.[And]
                             Me.OptionRadioButton.Checked = True
-                            Me.SecondRadioButton.Checked = False
+                            Me.SecondRadioButton2.Checked = False
                         Case AppEnums.CombineType.[Or]
                             Me.OptionRadioButton.Checked = False
-                            Me.SecondRadioButton.Checked = True
+                            Me.SecondRadioButton2.Checked = True
                         ' Custom has no radio of its own and is shown as And, so a later save
                         ' stores And.
                         Case AppEnums.CombineType.Custom
                             Me.OptionRadioButton.Checked = True
-                            Me.SecondRadioButton.Checked = False
+                            Me.SecondRadioButton2.Checked = False
                     End Select
 
                     Me.LoadFilterValues(_filterType.Conditions(_activeConditionIndex))
@@ -296,7 +296,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
             If _isValidated Then
                 ApplyButton.Enabled = False
                 Button14.Enabled = False
-                SaveButton.Enabled = False
+                SaveButton2.Enabled = False
                 Button15.Enabled = False
             End If
         Else
@@ -304,7 +304,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
             If _isValidated Then
                 ApplyButton.Enabled = True
                 Button14.Enabled = True
-                SaveButton.Enabled = True
+                SaveButton2.Enabled = True
                 Button15.Enabled = True
             End If
             ' With no conditions, the value list is cleared, the index resets to 0 and only
@@ -318,7 +318,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
         End If
     End Sub
 
-    Private Sub OnListCheckChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnListCheckChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckedItemsList.SelectedIndexChanged, ThirdRadioButton.CheckedChanged, FourthRadioButton.CheckedChanged
         ' Saves only while editing, and not while the list entry is being rewritten.
         If _isEditing And Not _isFilterLoaded Then
             SaveCurrentCondition()
@@ -327,10 +327,10 @@ Partial Public NotInheritable Class FilterEditFrmNew
 
 #End Region
 #Region " Select All Vars in List "
-    Private Sub ClearListSelection(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ClearListSelection(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckedItemsList.Leave
         Me.CheckedItemsList.ClearSelected()
     End Sub
-    Private Sub CheckAllItems(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CheckAllItems(ByVal sender As Object, ByVal e As System.EventArgs) Handles CloseButton.Click
         Dim i As Integer
         For i = 1 To Me.CheckedItemsList.Items.Count
             Me.CheckedItemsList.SetItemChecked(i - 1, True)
@@ -338,7 +338,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
         ' Saves once after all items change.
         SaveCurrentCondition()
     End Sub
-    Private Sub UncheckAllItems(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub UncheckAllItems(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveButton.Click
         Dim i As Integer
         For i = 1 To Me.CheckedItemsList.Items.Count
             Me.CheckedItemsList.SetItemChecked(i - 1, False)
@@ -348,7 +348,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
 
 #End Region
 #Region " Edit Value List "
-    Private Sub AddValuesClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub AddValuesClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles HelpButton.Click
         Dim LVForm As New FilterAddValsFrm
         ChartHelpers.AlignFormTo(ChartHelpers.WindowTarget.CenterOverParent, Me, LVForm)
         If LVForm.ShowDialog = DialogResult.OK Then
@@ -363,7 +363,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
 
 #End Region
 #Region " Change # Columns in List "
-    Private Sub ApplyNumericSelection(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ApplyNumericSelection(ByVal sender As Object, ByVal e As System.EventArgs) Handles SpinBox2.ValueChanged
         ' Ignored outside editing, so changes made while loading have no effect.
         If _isEditing Then
             Dim TempLB As ListBox = CheckedItemsList
@@ -376,18 +376,18 @@ Partial Public NotInheritable Class FilterEditFrmNew
 #Region " Range Values TextBoxes "
 
 
-    Private Sub OnListCheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnListCheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles FilterComboBox.SelectedIndexChanged, SortComboBox.SelectedIndexChanged, ValueComboBox.TextChanged, NameComboBox.TextChanged, OptionRadioButton.CheckedChanged, SecondRadioButton2.CheckedChanged
         If _isEditing And Not _isFilterLoaded Then
             SaveCurrentCondition()
         End If
     End Sub
-    Private Sub EditRangeValue1(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub EditRangeValue1(ByVal sender As Object, ByVal e As System.EventArgs) Handles ActionButton2.Click
         ' Passing the Text property ByRef makes VB copy the edited value back into the combo box.
         Me.EditTransformedText(Me.ValueComboBox.Text)
         Dim DTmp = Me.ValueComboBox.Focus
     End Sub
 
-    Private Sub EditRangeValue2(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub EditRangeValue2(ByVal sender As Object, ByVal e As System.EventArgs) Handles ApplyButton2.Click
         Me.EditTransformedText(Me.NameComboBox.Text)
         Dim DTmp = Me.NameComboBox.Focus
     End Sub

@@ -583,7 +583,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
   End Function
 
 #Region "Events KeyPress And ValueChanged"
-  Private Sub HandleFilterChanged(sender As Object, e As System.EventArgs)
+  Private Sub HandleFilterChanged(sender As Object, e As System.EventArgs) Handles NotesBox.TextChanged
     ' Changes are saved only while editing and not while the filter is being loaded, so filling
     ' the controls does not write back.
     If _isEditing And Not _isFilterLoaded Then

@@ -4,7 +4,7 @@ Namespace ZENDEZO
 Partial Public Class FilterEditFrmNew
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnFilterButtonClick(ByVal d As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnFilterButtonClick(ByVal d As System.Object, ByVal e As System.EventArgs) Handles OkButton.Click, AddButton.Click, SearchButton.Click, DeleteButton.Click, EditButton.Click, ExtraButton.Click, PreviewButton.Click, CancelButton2.Click, Button10.Click, Button7.Click, Button9.Click, Button2.Click, Button3.Click, Button4.Click, Button5.Click, Button6.Click, Button8.Click, Button11.Click, Button12.Click, BrowseButton.Click, ClearButton.Click
         ' Buttons are matched by Name, so each needs a distinct Name. The first match wins.
         Select Case CType(d, Button).Name
             Case OkButton.Name
@@ -22,7 +22,7 @@ Partial Public Class FilterEditFrmNew
                 InsertTemplate(5)
             Case PreviewButton.Name
                 InsertTemplate(6)
-            Case CancelButton.Name
+            Case CancelButton2.Name
                 InsertTemplate(7)
             Case Button10.Name
                 InsertTemplate(8)
@@ -36,11 +36,11 @@ Partial Public Class FilterEditFrmNew
         End Select
     End Sub
 
-    Private Sub OnTriggerButtonClick(d As Object, e As EventArgs)
+    Private Sub OnTriggerButtonClick(d As Object, e As EventArgs) Handles ItemListBox.DoubleClick
         ' This routes through the OK button so the insertion goes through the same path.
         OkButton.PerformClick()
     End Sub
-    Private Sub OnFilterCheckedChanged(d As Object, e As EventArgs)
+    Private Sub OnFilterCheckedChanged(d As Object, e As EventArgs) Handles EnableCheckBox.CheckedChanged
         If _isEditing Then
             Dim g As ListBox = ItemListBox
             ChartHelpers.RefillListPreservingSelection(g, _listValues, _variableNames, EnableCheckBox.Checked)
@@ -48,15 +48,15 @@ Partial Public Class FilterEditFrmNew
             ItemListBox = CType(g, RenlevoControls.ListBoxNC)
         End If
     End Sub
-    Private Sub OnResetTextClick(d As Object, e As EventArgs)
+    Private Sub OnResetTextClick(d As Object, e As EventArgs) Handles ResetButton2.Click
         NotesBox.Text = _originalFilterText
         Dim s As Boolean = NotesBox.Focus
     End Sub
-    Private Sub OnClearTextClick(d As Object, e As EventArgs)
+    Private Sub OnClearTextClick(d As Object, e As EventArgs) Handles BrowseButton2.Click
         NotesBox.Clear()
         Dim s As Boolean = NotesBox.Focus
     End Sub
-    Private Sub OnNumericValueChanged(d As Object, e As EventArgs)
+    Private Sub OnNumericValueChanged(d As Object, e As EventArgs) Handles SpinBox1.ValueChanged
         If _isEditing Then
             Dim g As ListBox = ItemListBox
             ChartHelpers.SetMultiColumnCount(g, CInt(SpinBox1.Value))
@@ -184,7 +184,7 @@ Partial Public Class FilterEditFrmNew
             .ScrollToCaret()
         End With
     End Sub
-    Private Sub OnHelpButtonClick(d As Object, e As EventArgs)
+    Private Sub OnHelpButtonClick(d As Object, e As EventArgs) Handles HighlightButton.Click, MenuItem5.Click
         HelpMenuHandlers.OpenHelpTarget(HelpMenuHandlers.HelpTarget.Faq)
     End Sub
 End Class

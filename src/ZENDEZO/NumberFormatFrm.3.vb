@@ -74,7 +74,7 @@ Partial Public NotInheritable Class NumberFormatFrm
 
     End Sub
 
-    Private Sub OnCancelClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnCancelClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelButton.Click
 
         '/// Set IsDirty to False as Cancel button is clicked. This will be used in the calling code to determine how forms were closed.
         IsDirty = False
@@ -83,7 +83,7 @@ Partial Public NotInheritable Class NumberFormatFrm
 
     End Sub
 
-    Private Sub OnOkClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnOkClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkButton.Click
 
         '/// Set IsDirty to True as OK button is clicked. This will be used in the calling code to determine how forms were closed.
         IsDirty = True
@@ -103,7 +103,7 @@ Partial Public NotInheritable Class NumberFormatFrm
     ''' This handler has no _isUpdating check, so it also runs when the category list changes while
     ''' the form is still loading.
     ''' </summary>
-    Private Sub OnNumberCategoryChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnNumberCategoryChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SymbolListBox.SelectedIndexChanged
 
         '/// Which category is selected:
         Select Case SymbolListBox.SelectedIndex
@@ -193,7 +193,7 @@ Partial Public NotInheritable Class NumberFormatFrm
 
     End Sub
 
-    Private Sub OnDecimalsChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnDecimalsChanged(ByVal sender As Object, ByVal e As EventArgs) Handles DecimalSpinBox.ValueChanged
 
         '/// Skip If form is being setup:
         If _isUpdating = False Then Exit Sub
@@ -206,7 +206,7 @@ Partial Public NotInheritable Class NumberFormatFrm
 
     End Sub
 
-    Private Sub OnCurrencySymbolChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnCurrencySymbolChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CurrencyComboBox.SelectedIndexChanged
 
         '/// Skip If form is being setup:
         If _isUpdating = False Then Exit Sub
@@ -218,7 +218,7 @@ Partial Public NotInheritable Class NumberFormatFrm
 
     End Sub
 
-    Private Sub OnNegativeOptionChecked(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnNegativeOptionChecked(ByVal sender As Object, ByVal e As EventArgs) Handles FixedRadioButton.CheckedChanged, ScientificRadioButton.CheckedChanged, NegativeRadioButton.CheckedChanged, PercentRadioButton.CheckedChanged, FractionRadio.CheckedChanged, PercentRadio.CheckedChanged
         '/// Is the radio button that was clicked now checked? Only respond if checked:
 
         '/// Skip if not ready:
@@ -254,7 +254,7 @@ Partial Public NotInheritable Class NumberFormatFrm
 
     End Sub
 
-    Private Sub OnCheckBoxChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnCheckBoxChanged(ByVal sender As Object, ByVal e As EventArgs) Handles NegativeCheckBox.CheckedChanged, DecimalCheckBox.CheckedChanged, ZeroCheckBox.CheckedChanged, RoundCheckBox.CheckedChanged, ThousandsCheckBox.CheckedChanged
         '/// Skip If form is being setup:
         If _isUpdating = False Then Exit Sub
 
@@ -273,7 +273,7 @@ Partial Public NotInheritable Class NumberFormatFrm
 
     End Sub
 
-    Private Sub OnCustomFormatSelected(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnCustomFormatSelected(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResultListView.SelectedIndexChanged
 
         '/// Skip If form is being setup:
         If _isUpdating = False Then Exit Sub
@@ -292,7 +292,7 @@ Partial Public NotInheritable Class NumberFormatFrm
 
     End Sub
 
-    Private Sub OnCustomFormatTextChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnCustomFormatTextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles DecimalsTextBox.TextChanged
 
         '/// Skip If form is being setup:
         If _isUpdating = False Then Exit Sub
@@ -305,7 +305,7 @@ Partial Public NotInheritable Class NumberFormatFrm
 
     End Sub
 
-    Private Sub OnCustomFormatListSelected(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnCustomFormatListSelected(ByVal sender As Object, ByVal e As EventArgs) Handles FormatListBox.SelectedIndexChanged
 
         ' This handler only copies the list entry into the text box and does not write to
         ' FormatSettings itself.
@@ -313,7 +313,7 @@ Partial Public NotInheritable Class NumberFormatFrm
 
     End Sub
 
-    Private Sub OnNumValueLabelsTypeChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnNumValueLabelsTypeChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ComboBox.SelectedIndexChanged
 
         '/// Skip If form is being setup:
         If _isUpdating = False Then Exit Sub
@@ -332,7 +332,7 @@ Partial Public NotInheritable Class NumberFormatFrm
 
 #Region "Date Range Format - Menu"
 
-    Private Sub OnDateValueLabelsTypeChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnDateValueLabelsTypeChanged(ByVal sender As Object, ByVal e As EventArgs) Handles SecondComboBox.SelectedIndexChanged
 
         '/// Skip If form is being setup:
         If _isUpdating = False Then Exit Sub
@@ -345,7 +345,7 @@ Partial Public NotInheritable Class NumberFormatFrm
 
     End Sub
 
-    Private Sub OnDateCategoryChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnDateCategoryChanged(ByVal sender As Object, ByVal e As EventArgs) Handles PrecisionListBox.SelectedIndexChanged
 
         '/// Which category is selected:
         Select Case PrecisionListBox.SelectedIndex

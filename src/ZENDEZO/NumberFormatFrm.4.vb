@@ -9,7 +9,7 @@ Partial Public NotInheritable Class NumberFormatFrm
 	' Declare variables
 
 
-	Private Sub FormatListSelectionChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub FormatListSelectionChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles HistoryListView.SelectedIndexChanged
 
 		' The handler acts only while _isUpdating is True. With it False, selection changes are
 		' ignored.
@@ -60,7 +60,7 @@ Partial Public NotInheritable Class NumberFormatFrm
 
 	End Sub
 
-	Private Sub CustomFormatTextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub CustomFormatTextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles AmountTextBox.TextChanged
 
 		' Update the structure if we have a new date number format.
 		If Not _isUpdating Then Exit Sub
@@ -70,7 +70,7 @@ Partial Public NotInheritable Class NumberFormatFrm
 
 	End Sub
 
-	Private Sub ShowSelectedFormatSample(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub ShowSelectedFormatSample(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles UnitListBox.SelectedIndexChanged
 
 		' Create a new custom format string based on the item that was selected.
 

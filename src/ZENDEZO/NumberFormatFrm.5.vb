@@ -106,13 +106,13 @@ Partial Class NumberFormatFrm
         FillNumValueLabels()
         ' The combo holds only two entries, so the stored type must convert to 0 or 1.
         ComboBox.SelectedIndex = CInt(FormatSettings.NumValueLabelsType)
-        Dim spread As FpSpread = Spread
+        Dim spread As FpSpread = Me.Spread
         Dim sheet As SheetView = SheetView
         ' The spread and sheet are fetched, configured, then written back. Without the Set calls
         ' the changes would not reach the form.
         ConfigureSheet(FormatSettings.NumValueLabelsType, spread, sheet)
         SheetView = sheet
-        Spread = spread
+        Me.Spread = spread
 
         With DropDownButton
             j = 0

@@ -192,7 +192,7 @@ Partial Public NotInheritable Class NumberFormatFrm
 
     End Function
 
-    Private Sub OnApplyClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnApplyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button.Click
 
         Dim proceed As Boolean = True
 
@@ -220,7 +220,7 @@ Partial Public NotInheritable Class NumberFormatFrm
         End If
     End Sub
 
-    Private Sub BuildNumericValueLabels(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BuildNumericValueLabels(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DropDownButton.ButtonClicked
 
         Dim proceed As Boolean
         Dim presetIndex As Integer = DropDownButton.SelectedIndex
@@ -342,7 +342,7 @@ Partial Public NotInheritable Class NumberFormatFrm
         End If
     End Sub
 
-    Private Sub OnContextMenuOpening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub OnContextMenuOpening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenu.Opening
 
         ' In edit mode the first item is relabelled, and the second item, the sixth item and the
         ' separator are hidden. Its Enabled state is left as the previous opening set it.

@@ -8,7 +8,7 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class NumberFormatFrm
     Inherits System.Windows.Forms.Form
 
-	Private Sub EditMenuItemClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub EditMenuItemClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FirstMenuItem.Click, SecondMenuItem.Click, ThirdMenuItem.Click, FourthMenuItem.Click, FifthMenuItem.Click, SixthMenuItem.Click
 
 
         ' While a cell is being edited, the menu acts on that cell's text editor and not on the
@@ -65,11 +65,11 @@ Partial Public NotInheritable Class NumberFormatFrm
 
     End Sub
 
-	Private Sub EnableUndoOnEditorNotify(ByVal sender As System.Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs)
+	Private Sub EnableUndoOnEditorNotify(ByVal sender As System.Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs) Handles Spread.EditChange
 		FirstMenuItem.Enabled = True
 	End Sub
 
-	Private Sub OnEditStarting(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub OnEditStarting(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Spread.EditModeOn
 		' The editing control gets the same context menu as the grid. Undo stays off until the
 		' editor reports a change.
 		Spread.EditingControl.ContextMenuStrip = ContextMenu
@@ -82,22 +82,22 @@ Partial Public NotInheritable Class NumberFormatFrm
 
 	End Sub
 
-	Private Sub ResetNumberFormat(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub ResetNumberFormat(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Spread.EditModeOff
 
         Dim SpreadRef As FarPoint.Win.Spread.FpSpread = DirectCast(sender, FarPoint.Win.Spread.FpSpread)
         Call FormatParser.SetArrowKeyHandling(SpreadRef, 0)
 
 	End Sub
 
-	Private Sub UseFirstFocusRenderer(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub UseFirstFocusRenderer(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Spread.GotFocus
 		Spread.FocusRenderer = AppHost.ActiveDataFactory.GetActiveForm().ActiveMarquee
 	End Sub
 
-	Private Sub UseSecondFocusRenderer(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub UseSecondFocusRenderer(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Spread.LostFocus
 		Spread.FocusRenderer = AppHost.ActiveDataFactory.GetActiveForm().ActiveDotted
 	End Sub
 
-	Private Sub OnValueLabelCellChanged(ByVal sender As System.Object, ByVal e As FarPoint.Win.Spread.SheetViewEventArgs)
+	Private Sub OnValueLabelCellChanged(ByVal sender As System.Object, ByVal e As FarPoint.Win.Spread.SheetViewEventArgs) Handles SheetView.CellChanged
 
 		' Labels are saved only during an update, not while _isLoaded is set, and only when
 		' numeric value labels are switched off.
@@ -111,7 +111,7 @@ Partial Public NotInheritable Class NumberFormatFrm
 
     End Sub
 
-    Private Sub ApplyNumberFormat(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ApplyNumberFormat(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SecondButton.Click
         Dim SaveOK As Boolean = True
 
         ' The Yes/No prompt appears only when the second sheet already has filled rows. Any answer
@@ -138,7 +138,7 @@ Partial Public NotInheritable Class NumberFormatFrm
         End If
     End Sub
 
-	Private Sub BuildDatedValueLabels(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub BuildDatedValueLabels(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PresetListsDateButton.ButtonClicked
         Dim Answer As Integer = PresetListsDateButton.SelectedIndex
 		Dim SaveOK As Boolean = True
 
@@ -230,7 +230,7 @@ Partial Public NotInheritable Class NumberFormatFrm
 		End If
 	End Sub
 
-	Private Sub ContextMenuOpening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)
+	Private Sub ContextMenuOpening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles SecondContextMenu.Opening
 
 		If SecondSpread.EditMode Then
 			' Inside the editor, only editor commands apply, so redo, paste-range and their
@@ -265,7 +265,7 @@ Partial Public NotInheritable Class NumberFormatFrm
 	''' <summary>
 	''' Same setup as OnEditStarting, applied to the second grid and its context menu.
 	''' </summary>
-	Private Sub SheetOnEditStarting(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub SheetOnEditStarting(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SecondSpread.EditModeOn
 		SecondSpread.EditingControl.ContextMenuStrip = SecondContextMenu
 		SeventhMenuItem.Enabled = False
 
@@ -274,7 +274,7 @@ Partial Public NotInheritable Class NumberFormatFrm
         Call FormatParser.SetArrowKeyHandling(SecondSpreadRef, DirectCast(sender, FarPoint.Win.Spread.FpSpread).ActiveSheet.ActiveCell.Value)
 	End Sub
 
-	Private Sub SheetResetNumberFormat(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub SheetResetNumberFormat(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SecondSpread.EditModeOff
 
         Dim SecondSpreadRef As FarPoint.Win.Spread.FpSpread = DirectCast(sender, FarPoint.Win.Spread.FpSpread)
         Call FormatParser.SetArrowKeyHandling(SecondSpreadRef, 0)
@@ -284,7 +284,7 @@ Partial Public NotInheritable Class NumberFormatFrm
 	''' <summary>
 	''' Same routing as EditMenuItemClick, applied to the second grid and its menu items.
 	''' </summary>
-	Private Sub SheetEditMenuItemClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub SheetEditMenuItemClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SeventhMenuItem.Click, EighthMenuItem.Click, NinthMenuItem.Click, TenthMenuItem.Click, EleventhMenuItem.Click, TwelfthMenuItem.Click
 
         If SecondSpread.EditMode Then
 
@@ -338,19 +338,19 @@ Partial Public NotInheritable Class NumberFormatFrm
 
     End Sub
 
-	Private Sub SheetEnableUndoOnEditorNotify(ByVal sender As System.Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs)
+	Private Sub SheetEnableUndoOnEditorNotify(ByVal sender As System.Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs) Handles SecondSpread.EditChange
 		SeventhMenuItem.Enabled = True
 	End Sub
 
-	Private Sub SheetUseFirstFocusRenderer(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub SheetUseFirstFocusRenderer(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SecondSpread.GotFocus
 		SecondSpread.FocusRenderer = AppHost.ActiveDataFactory.GetActiveForm().ActiveMarquee
 	End Sub
 
-	Private Sub SheetUseSecondFocusRenderer(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub SheetUseSecondFocusRenderer(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SecondSpread.LostFocus
 		SecondSpread.FocusRenderer = AppHost.ActiveDataFactory.GetActiveForm().ActiveDotted
 	End Sub
 
-	Private Sub OnDateCellChanged(ByVal sender As System.Object, ByVal e As FarPoint.Win.Spread.SheetViewEventArgs)
+	Private Sub OnDateCellChanged(ByVal sender As System.Object, ByVal e As FarPoint.Win.Spread.SheetViewEventArgs) Handles SecondSheetView.CellChanged
 
         If _isUpdating Then
 

@@ -144,30 +144,30 @@ Partial Public NotInheritable Class PasswordForm
         Call TogglePanel()
     End Sub
     ' ------------------------------------------------------------------------------------------------
-    Private Sub OnNavigateFirstClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnNavigateFirstClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadCat_ChkBx.Click
         ' Switching the list kind happens only while _isInitializing is True.
         If _isInitializing Then
             SetListKind(FormState.First)
         End If
     End Sub
     ' ------------------------------------------------------------------------------------------------
-    Private Sub OnNavigateSecondClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnNavigateSecondClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadCat_LinkRadbtn.Click
         If _isInitializing Then
             SetListKind(FormState.Second)
         End If
     End Sub
     ' ------------------------------------------------------------------------------------------------
-    Private Sub OnNavigateThirdClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnNavigateThirdClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadCat_WebRadBtn.Click
         If _isInitializing Then
             SetListKind(FormState.Third)
         End If
     End Sub
     ' ------------------------------------------------------------------------------------------------
-    Private Sub OnExpandAllClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnExpandAllClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExpandItem.Click
         tvVariables.ExpandAll()
     End Sub
     ' ------------------------------------------------------------------------------------------------
-    Private Sub OnCollapseAllClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnCollapseAllClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CollapseItem.Click
         tvVariables.CollapseAll()
     End Sub
     ' ------------------------------------------------------------------------------------------------

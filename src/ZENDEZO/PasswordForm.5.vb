@@ -177,20 +177,20 @@ Partial Public NotInheritable Class PasswordForm
 
 #End Region
 #Region " Left Panel Buttons "
-    Private Sub OnTabOneClick(ByVal S As Object, ByVal e As EventArgs)
+    Private Sub OnTabOneClick(ByVal S As Object, ByVal e As EventArgs) Handles TabOneItem.Click
         NavigateToKey(CStr(1))
         ' Clearing the selection lets a later click on the same tree node raise selection again
         ' and reload its category.
         TreeViewNC1.SelectedNode = Nothing
     End Sub
 
-    Private Sub OnTabTwoClick(ByVal S As Object, ByVal e As EventArgs)
+    Private Sub OnTabTwoClick(ByVal S As Object, ByVal e As EventArgs) Handles TabTwoItem.Click
         NavigateToKey(CStr(2))
         TreeViewNC1.SelectedNode = Nothing
         HelpMenuItem.Text = StringTable.ReadString(305926)
     End Sub
 
-    Private Sub OnTabThreeClick(ByVal S As Object, ByVal e As EventArgs)
+    Private Sub OnTabThreeClick(ByVal S As Object, ByVal e As EventArgs) Handles TabThreeItem.Click
         NavigateToKey(CStr(3))
         TreeViewNC1.SelectedNode = Nothing
         HelpMenuItem.Text = StringTable.ReadString(305926)

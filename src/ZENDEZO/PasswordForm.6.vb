@@ -181,7 +181,7 @@ Partial Public NotInheritable Class PasswordForm
     End Sub
 
 
-    Private Sub OnNavigationLeave(sender As Object, e As System.ComponentModel.CancelEventArgs)
+    Private Sub OnNavigationLeave(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles PanelContextMenu.Opening
 
         ' Relies on OnCategoryButtonMouseDown having set _lastClickedButton. _isDirty makes the
         ' next drop-down close return focus to the button panel.
@@ -197,7 +197,7 @@ Partial Public NotInheritable Class PasswordForm
 
     End Sub
 
-    Private Sub OnMenuDropDownClosed(sender As Object, e As System.Windows.Forms.ToolStripDropDownClosedEventArgs)
+    Private Sub OnMenuDropDownClosed(sender As Object, e As System.Windows.Forms.ToolStripDropDownClosedEventArgs) Handles PanelContextMenu.Closed
         If _isDirty Then
             Dim g As Boolean = TreeScrollButtonCats.Focus()
             _isDirty = False
@@ -227,7 +227,7 @@ Partial Public NotInheritable Class PasswordForm
 
     End Sub
 
-    Private Sub OnPanelResize(sender As Object, e As EventArgs)
+    Private Sub OnPanelResize(sender As Object, e As EventArgs) Handles TreeScrollButtonCats.Resize
 
         ' Layout only runs while _isInitializing is True; any other resize is ignored.
         If Not _isInitializing Then Exit Sub
@@ -273,7 +273,7 @@ Partial Public NotInheritable Class PasswordForm
 
     End Sub
 
-    Private Sub OnScrollTimerTick(sender As Object, e As EventArgs)
+    Private Sub OnScrollTimerTick(sender As Object, e As EventArgs) Handles TickTimer.Tick
 
         ' Stopping first makes each tick run only once per Start.
         TickTimer.Stop()

@@ -99,19 +99,19 @@ Partial Public NotInheritable Class PasswordForm
 		HelpMenuItem.Text = "Filter"
 		NavigateToKey(0)
 	End Sub
-	Private Sub OnButtonEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnButtonEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles RecentButton_AllProcs.Enter, RecentButton_1.Enter, RecentButton_2.Enter, RecentButton_3.Enter, RecentButton_4.Enter
 		CType(eventSender, Button).ForeColor = Color.Black
 	End Sub
-	Private Sub OnButtonLeave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnButtonLeave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles RecentButton_AllProcs.Leave, RecentButton_1.Leave, RecentButton_2.Leave, RecentButton_3.Leave, RecentButton_4.Leave
 		' A focused button stays black after the pointer leaves.
 		If Not CType(eventSender, Button).Focused Then
 			CType(eventSender, Button).ForeColor = Color.White
 		End If
 	End Sub
-	Private Sub OnButtonMouseEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnButtonMouseEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles RecentButton_AllProcs.MouseEnter, RecentButton_1.MouseEnter, RecentButton_2.MouseEnter, RecentButton_3.MouseEnter, RecentButton_4.MouseEnter
 		CType(eventSender, Button).ForeColor = Color.Black
 	End Sub
-	Private Sub OnButtonMouseLeave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnButtonMouseLeave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles RecentButton_AllProcs.MouseLeave, RecentButton_1.MouseLeave, RecentButton_2.MouseLeave, RecentButton_3.MouseLeave, RecentButton_4.MouseLeave
 		Dim testRectangle As Rectangle = CType(eventSender, Button).Bounds
 		' Bounds is in parent coordinates, so the cursor is converted to the parent's client space
 		' before testing.
@@ -119,7 +119,7 @@ Partial Public NotInheritable Class PasswordForm
 			CType(eventSender, Button).ForeColor = Color.White
 		End If
 	End Sub
-	Private Sub OnSearchBoxLeave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnSearchBoxLeave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SearchCombo.Leave
 		If SearchCombo.Text = "" Or Trim(SearchCombo.Text) = LastSearchText Then
 			SearchCombo.Text = LastSearchText
 			SearchCombo.ForeColor = System.Drawing.SystemColors.ControlDark
@@ -127,7 +127,7 @@ Partial Public NotInheritable Class PasswordForm
 			SearchCombo.ForeColor = System.Drawing.SystemColors.ControlText
 		End If
 	End Sub
-	Private Sub OnSearchBoxEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnSearchBoxEnter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SearchCombo.Enter
 		' Grey only while the box shows LastSearchText and lacks focus.
 		If SearchCombo.Text = LastSearchText And Not SearchCombo.Focused Then
 			SearchCombo.ForeColor = System.Drawing.SystemColors.ControlDark

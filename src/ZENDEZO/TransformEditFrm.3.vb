@@ -375,9 +375,9 @@ Private Sub BuildOutputText()
         Doc.Text = Doc.Text & StringTable.ReadString(478761) & NIFThenArgs
     End If
 
-    Dim previewBox As RichTextBox = previewBox
+    Dim previewBox As RichTextBox = Me.previewBox
     StyleMapper.RenderDocument(previewBox, Doc)
-    previewBox = previewBox
+    Me.previewBox = previewBox
 
     previewBox.Refresh()
 

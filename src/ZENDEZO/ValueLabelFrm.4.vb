@@ -205,9 +205,9 @@ Partial Public NotInheritable Class ValueLabelFrm
     End Sub
 
     Private Sub EditBtn2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpButton.Click
-        Dim ItemList As ListBox = ItemList
+        Dim ItemList As ListBox = Me.ItemList
         LoadValueLabels(ItemList)
-        ItemList = CType(ItemList, RenlevoControls.ListBoxNC)
+        Me.ItemList = CType(ItemList, RenlevoControls.ListBoxNC)
         MasterEnableDisable()
     End Sub
 
