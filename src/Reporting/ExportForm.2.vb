@@ -123,7 +123,7 @@ Partial Friend NotInheritable Class ExportForm
 		End Select
 	End Sub
 
-	Private Sub SelectTabRadio(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub SelectTabRadio(ByVal sender As Object, ByVal e As System.EventArgs) Handles SearchTextBox.TextChanged
 		RbOther.Checked = True
 	End Sub
 

@@ -7,7 +7,6 @@ Partial Friend NotInheritable Class ExportForm
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.QuaternaryRadioButton = New RenlevoControls.RadioButtonNC()
         Me.MissingIndicator = New RenlevoControls.ComboBoxNC()
         Me.TextBetween = New RenlevoControls.ComboBoxNC()
         Me.FormBackPanel = New RenlevoControls.PanelFormBack()
@@ -551,11 +550,6 @@ Partial Friend NotInheritable Class ExportForm
         Me.ButtonPanel.ResumeLayout(False)
         Me.ButtonPanel.PerformLayout()
         Me.MainPanel.ResumeLayout(False)
-        '
-        'QuaternaryRadioButton
-        '
-        Me.QuaternaryRadioButton.Name = "QuaternaryRadioButton"
-        Me.Controls.Add(Me.QuaternaryRadioButton)
         '
         'MissingIndicator
         '

@@ -346,7 +346,7 @@ ExitSub:
             End If
         End Sub
 
-        Private Sub OnEncodingChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        Private Sub OnEncodingChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EncodingComboBox.SelectedIndexChanged
             If SourceFile.NeedsEncoding = True Then
                 Dim tmpText As String
                 tmpText = CType(EncodingComboBox, System.Windows.Forms.ComboBox).SelectedItem.ToString()

@@ -307,7 +307,7 @@ Partial Friend NotInheritable Class ImportForm
 
 	End Sub
 
-	Private Sub OnRichTextPaint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs)
+	Private Sub OnRichTextPaint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles LogoPicture.Paint
 		DrawLineNumbers(e.Graphics)
 	End Sub
 

@@ -11,7 +11,7 @@ Partial Friend NotInheritable Class ImportForm
 
 #Region "Form Events"
 
-    Private Sub OnEditorNotify(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs)
+    Private Sub OnEditorNotify(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs) Handles PreviewSpread.EditChange
         ' <Summary>
         ' Description:  If the value in the check box changes, change the data menu 
         '               item button.
@@ -32,7 +32,7 @@ Partial Friend NotInheritable Class ImportForm
 
     End Sub
 
-    Private Sub OnHideColumnsChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnHideColumnsChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles HideNonImportColumnsCheckBox.CheckedChanged
         ' Hide or show columns that are not data
         Dim SS1 As FarPoint.Win.Spread.SheetView = PreviewSheet
 
@@ -48,7 +48,7 @@ Partial Friend NotInheritable Class ImportForm
 
     End Sub
 
-    Private Sub OnSelectionChecked(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnSelectionChecked(ByVal sender As Object, ByVal e As EventArgs) Handles ImportSelectionButton.Click, DoNotImportSelectionButton.Click
         ' <Summary>
         ' Description:  Use the Select All/Deselect All button to (de)select 
         '               all columns of data
@@ -76,7 +76,7 @@ Partial Friend NotInheritable Class ImportForm
 
     End Sub
 
-    Private Sub OnClearSelection(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnClearSelection(ByVal sender As Object, ByVal e As System.EventArgs) Handles SelectAllColumnsButton.Click
         ' Select all cells
         With PreviewSheet
             ' The old selection is cleared first so the full range replaces it rather than adding
@@ -86,7 +86,7 @@ Partial Friend NotInheritable Class ImportForm
         End With
     End Sub
 
-    Private Sub OnRadioClicked(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnRadioClicked(ByVal sender As Object, ByVal e As EventArgs) Handles ValueTextBox.TextChanged
         ' <Summary>
         ' Description:  Force the radio buttons to be exclusively selected
         ' </Summary>
@@ -108,7 +108,7 @@ Partial Friend NotInheritable Class ImportForm
 
     End Sub
 
-    Private Sub OnDelimiterChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnDelimiterChanged(ByVal sender As Object, ByVal e As EventArgs) Handles OptionOne.CheckedChanged, OptionTwo.CheckedChanged, OptionThree.CheckedChanged, OptionFour.CheckedChanged, OptionFive.CheckedChanged, OptionSix.CheckedChanged
         ' <Summary>
         ' Description:  Get the selected separator
         '       Calls:  LoadImportedData, LoadSheetLayout
@@ -162,7 +162,7 @@ Partial Friend NotInheritable Class ImportForm
         If Not HasError Then DialogResult = System.Windows.Forms.DialogResult.OK
     End Sub
 
-    Private Sub OnInvalidatePreview(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnInvalidatePreview(ByVal sender As Object, ByVal e As System.EventArgs) Handles NotesEditor.VScroll
         ' <Summary>
         ' Description:  Refreshes the form when a separator is clicked in the 
         '               separator display window
@@ -170,7 +170,7 @@ Partial Friend NotInheritable Class ImportForm
         LogoPicture.Invalidate()
     End Sub
 
-    Private Sub OnFileTypeChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnFileTypeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ChoiceRadioButton.CheckedChanged, FixedWidthRadio.CheckedChanged
         ' <Summary>
         ' Description:  Changes image from ascii fixed to ascii
         '               delimited.
@@ -190,7 +190,7 @@ Partial Friend NotInheritable Class ImportForm
 
     End Sub
 
-    Private Sub OnFixedFormatChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnFixedFormatChanged(ByVal sender As Object, ByVal e As EventArgs) Handles NameTextBox.TextChanged
         ' <Summary>
         ' Description:  If a user entered fortran format is diffrent from the 
         '               one they clicked show "Go To Format Statement", store
@@ -210,7 +210,7 @@ Partial Friend NotInheritable Class ImportForm
 
     End Sub
 
-    Private Sub OnTableSelectionChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnTableSelectionChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ChoiceList.SelectedIndexChanged
         ' <Summary>
         ' Description:  Enable/diable import options button and set up the table import number
         '               Calls:  BuildTableIndex

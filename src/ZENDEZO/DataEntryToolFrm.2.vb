@@ -15,7 +15,7 @@ Partial Public NotInheritable Class DataEntryToolFrm
    ''' While a cell is being edited, the commands act on the in-cell editor's text; otherwise they
    ''' act on the sheet.
    ''' </summary>
-   Private Sub OnEditMenuClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub OnEditMenuClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteMenuItem.Click, ExportMenuItem.Click, PrintMenuItem.Click, CopyMenuItem.Click, PasteMenuItem.Click, ClearMenuItem.Click
       If SpreadGrid.EditMode Then
          Dim EditControl As FarPoint.Win.Spread.CellType.GeneralEditor
 
@@ -84,7 +84,7 @@ Partial Public NotInheritable Class DataEntryToolFrm
 
    End Sub
 
-   Private Sub OnEditMenuOpening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)
+   Private Sub OnEditMenuOpening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles RowContextMenu.Opening
       ' Redo and Clear are hidden during editing, and the undo item's text changes to match the
       ' editor's command.
       If SpreadGrid.EditMode Then

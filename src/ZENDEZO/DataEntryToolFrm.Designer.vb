@@ -7,8 +7,6 @@ Partial Class DataEntryToolFrm
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.ComboBox_NavigationType = New RenlevoControls.ComboBoxNC()
-        Me.CheckBox_DisplayDataType = New RenlevoControls.CheckBoxNC()
         Me._components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(DataEntryToolFrm))
         Dim FlatScrollBarRenderer1 As FarPoint.Win.Spread.FlatScrollBarRenderer = New FarPoint.Win.Spread.FlatScrollBarRenderer()
@@ -585,15 +583,11 @@ Partial Class DataEntryToolFrm
         Me.CurvedPanel.PerformLayout()
         Me.HeaderPanel.ResumeLayout(False)
         '
-        'ComboBox_NavigationType
+        'ComboBox_NavigationType, CheckBox_DisplayDataType: the code's names of the navigation combo and the
+        'data-type check box
         '
-        Me.ComboBox_NavigationType.Name = "ComboBox_NavigationType"
-        Me.Controls.Add(Me.ComboBox_NavigationType)
-        '
-        'CheckBox_DisplayDataType
-        '
-        Me.CheckBox_DisplayDataType.Name = "CheckBox_DisplayDataType"
-        Me.Controls.Add(Me.CheckBox_DisplayDataType)
+        Me.ComboBox_NavigationType = Me.ComboBoxNavigationType
+        Me.CheckBox_DisplayDataType = Me.CheckBoxDisplayDataType
         Me.ResumeLayout(False)
 
     End Sub

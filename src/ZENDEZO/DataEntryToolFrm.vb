@@ -151,7 +151,7 @@ Partial Public NotInheritable Class DataEntryToolFrm
 
 #Region "Data entry handlers"
 
-    Private Sub OnSheetCellChanged(sender As Object, e As SheetViewEventArgs)
+    Private Sub OnSheetCellChanged(sender As Object, e As SheetViewEventArgs) Handles GridSheet.CellChanged
         If _isInitialized Then
             ' Event columns are 0-based, while the cell helpers are 1-based, hence the +1. Column
             ' 4 holds the values and column 3 affects the column widths.
@@ -184,33 +184,33 @@ Partial Public NotInheritable Class DataEntryToolFrm
         End If
     End Sub
 
-    Private Sub OnSpreadGotFocus(sender As System.Object, e As System.EventArgs)
+    Private Sub OnSpreadGotFocus(sender As System.Object, e As System.EventArgs) Handles SpreadGrid.GotFocus
         SpreadGrid.FocusRenderer = My.Forms.GrdFrm.EnhancedFocusRenderer
     End Sub
 
-    Private Sub OnSpreadLostFocus(ByVal sender As Object, e As System.EventArgs)
+    Private Sub OnSpreadLostFocus(ByVal sender As Object, e As System.EventArgs) Handles SpreadGrid.LostFocus
         ' Keeps the enhanced focus look while focus moves to ConfirmButton.
         If Not ConfirmButton.Focused Then
             SpreadGrid.FocusRenderer = My.Forms.GrdFrm.SolidFocusRenderer
         End If
     End Sub
 
-    Private Sub OnEditStarting(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnEditStarting(ByVal sender As Object, ByVal e As System.EventArgs) Handles SpreadGrid.EditModeOn
         SpreadGrid.EditingControl.ContextMenuStrip = RowContextMenu
         CopyMenuItem.Enabled = False
         ' Arrow key behaviour follows the value being edited and is reset to 0 in OnEditStopped.
         Call Reporting.FormatParser.SetArrowKeyHandling(CType(sender, FpSpread), CType(sender, FpSpread).ActiveSheet.ActiveCell.Value)
     End Sub
 
-    Private Sub OnEditStopped(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnEditStopped(ByVal sender As Object, ByVal e As System.EventArgs) Handles SpreadGrid.EditModeOff
         Call Reporting.FormatParser.SetArrowKeyHandling(CType(sender, FpSpread), 0)
     End Sub
 
-    Private Sub OnEditorNotify(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs)
+    Private Sub OnEditorNotify(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs) Handles SpreadGrid.EditChange
         CopyMenuItem.Enabled = True
     End Sub
 
-    Private Sub OnRefreshRequested(sender As System.Object, e As System.EventArgs)
+    Private Sub OnRefreshRequested(sender As System.Object, e As System.EventArgs) Handles ButtonThree.Click
         Dim WasAddedEntry As Boolean
 
         WasAddedEntry = PromptForItems(False)
@@ -218,7 +218,7 @@ Partial Public NotInheritable Class DataEntryToolFrm
 
 #End Region
 
-    Private Sub OnActionButtonClick(sender As System.Object, e As System.EventArgs)
+    Private Sub OnActionButtonClick(sender As System.Object, e As System.EventArgs) Handles ButtonFive.Click, ButtonTwo.Click, ButtonOne.Click
         Dim ans As DialogResult
         Select Case CType(sender, Button).Name
             Case ButtonFive.Name
@@ -250,7 +250,7 @@ Partial Public NotInheritable Class DataEntryToolFrm
         End Select
     End Sub
 
-    Private Sub OnNavigationButtonClick(sender As System.Object, e As System.EventArgs)
+    Private Sub OnNavigationButtonClick(sender As System.Object, e As System.EventArgs) Handles ButtonFour.Click, PreviousButton.Click, ResetButton.Click, SearchButton.Click, NextButton.Click
         Dim Direction As NavigationType
 
         If CType(sender, Button).Name = ButtonFour.Name Then
@@ -274,7 +274,7 @@ Partial Public NotInheritable Class DataEntryToolFrm
 
 #Region "Filter Menu Items, both context and main menu"
 
-    Private Sub OnFilterClick(sender As Object, e As System.EventArgs)
+    Private Sub OnFilterClick(sender As Object, e As System.EventArgs) Handles ConfirmButton.Click
         Dim junkB = SpreadGrid.Focus()
         Dim MyColumn As Integer
         Dim MyRow As Integer
@@ -300,7 +300,7 @@ Partial Public NotInheritable Class DataEntryToolFrm
 
 #End Region
 
-    Private Sub OnHelpClick(sender As System.Object, e As System.EventArgs)
+    Private Sub OnHelpClick(sender As System.Object, e As System.EventArgs) Handles OrangeButton.Click
         Dim HelpTopic As String = Reporting.StringTable.ReadString(377326)
         Call Reporting.HelpLauncher.OpenHelpTopic(HelpTopic, 0)
     End Sub

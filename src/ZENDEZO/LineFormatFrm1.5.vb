@@ -14,7 +14,7 @@ Partial Public NotInheritable Class LineFormatFrm1
 
 #Region "Misc"
 
-    Private Sub OnApplyClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnApplyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_ChangeAll.Click
 
         Dim ChartObject As String = StringTable.ReadString(241028)
         If UseAlternateMode Then
@@ -29,7 +29,7 @@ Partial Public NotInheritable Class LineFormatFrm1
 
     End Sub
 
-    Private Sub SaveLineGroups(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SaveLineGroups(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCopyToDefaults.Click
 
         Dim ButtonN As Integer, i As Integer
 

@@ -173,6 +173,7 @@ Partial Class LineFormatFrm1
         Me.SpinAddStart = New RenlevoControls.SpinBoxNC()
         Me.SpinAddEnd = New RenlevoControls.SpinBoxNC()
         Me.ButtonCopyToDefaults = New RenlevoControls.ButtonNC()
+        Me.Btn_ChangeAll = New RenlevoControls.ButtonNC()
         Me.MenuFile = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuResetLinesDefaults = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuLoadLines = New System.Windows.Forms.ToolStripMenuItem()
@@ -755,6 +756,12 @@ Partial Class LineFormatFrm1
         Me.ButtonCopyToDefaults.Name = "ButtonCopyToDefaults"
         Me.ButtonCopyToDefaults.Location = New System.Drawing.Point(610, 430)
         Me.Controls.Add(Me.ButtonCopyToDefaults)
+        '
+        'Btn_ChangeAll
+        '
+        Me.Btn_ChangeAll.Name = "Btn_ChangeAll"
+        Me.Btn_ChangeAll.Location = New System.Drawing.Point(610, 490)
+        Me.Controls.Add(Me.Btn_ChangeAll)
         '
         'MenuFile
         '

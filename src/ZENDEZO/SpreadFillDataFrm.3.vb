@@ -224,14 +224,14 @@ Partial Public NotInheritable Class SpreadFillDataFrm
     End Sub
 
 
-    Private Sub ClickButtonOnMouse(sender As Object, e As MouseEventArgs)
+    Private Sub ClickButtonOnMouse(sender As Object, e As MouseEventArgs) Handles SearchWatermarkBox.MouseDoubleClick
         ' PerformClick raises Click only when SaveButton is enabled and visible.
         SaveButton.PerformClick()
     End Sub
 
 #Region "Functions"
 
-    Private Sub EditWatermarkText(sender As Object, e As EventArgs)
+    Private Sub EditWatermarkText(sender As Object, e As EventArgs) Handles SaveButton.Click
 
         ' TopMost is cleared so the variable picker is not covered by this form. It is then set to
         ' True whatever it was before.

@@ -10,7 +10,7 @@ Partial Public NotInheritable Class SpreadPageSetupFrm
     Dim _headerText As String
     Dim _footerText As String
 
-    Private Sub CBPrintRegion_Entered(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+    Private Sub CBPrintRegion_Entered(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles NextButton.Click
         Dim activeRange As CellRange
 
         ' The 0 argument is passed through unchanged; the returned range is the selection, or the
@@ -43,14 +43,14 @@ Partial Public NotInheritable Class SpreadPageSetupFrm
     ''' <summary>
     ''' Sets all four range spins to 0, the same values the -1 branches above produce.
     ''' </summary>
-    Private Sub ClearText_Entered(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+    Private Sub ClearText_Entered(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles BackButton.Click
         MarginSpin.Value = 0
         EndPageSpin.Value = 0
         CopiesSpin.Value = 0
         StartPageSpin.Value = 0
     End Sub
 
-    Private Sub visi_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+    Private Sub visi_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles OkButton.Click, PrevPageButton.Click, HelpButton.Click, ResetButton.Click
         ' Previews build their own PrintInfo, so they never change _printInfo.
         Dim printInfo As New PrintInfo
         ' Defaults go in first, so anything ApplyPrintSettings sets is written last.
@@ -59,7 +59,7 @@ Partial Public NotInheritable Class SpreadPageSetupFrm
         ProcDataHelpers.PrintActiveSheet(printInfo, False)
     End Sub
 
-    Private Sub VisiPDF_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+    Private Sub VisiPDF_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles CancelButton.Click, PrintButton.Click, NextPageButton.Click, ApplyButton.Click
         Dim printInfo As New PrintInfo
         ProcDataHelpers.ApplyDefaultPrintSettings(printInfo)
         ApplyPrintSettings(printInfo)
@@ -80,7 +80,7 @@ Partial Public NotInheritable Class SpreadPageSetupFrm
         Me.Close()
     End Sub
 
-    Private Sub optPaperOrientation_CheckedChanged(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+    Private Sub optPaperOrientation_CheckedChanged(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles RadioButton4.Click
         ' Whatever raised the event, this leaves RadioButton4 checked and RadioButton3 cleared.
         ' The assignment raises CheckedChanged again, and the guard stops the repeat once
         ' RadioButton4 is checked.
@@ -90,7 +90,7 @@ Partial Public NotInheritable Class SpreadPageSetupFrm
         End If
     End Sub
 
-    Private Sub optPaperOrientation_CheckedChanged1(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+    Private Sub optPaperOrientation_CheckedChanged1(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles RadioButton3.Click
         ' Mirror of the handler above; it leaves RadioButton3 checked and RadioButton4 cleared.
         If RadioButton3.Checked = False Then
             RadioButton3.Checked = True
@@ -98,7 +98,7 @@ Partial Public NotInheritable Class SpreadPageSetupFrm
         End If
     End Sub
 
-    Private Sub cmblefthf_CBSelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmblefthf_CBSelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles PaperSizeCombo.SelectedIndexChanged
         Dim mlh As String
         mlh = TranslateCBtoHeaderFooter(CType(PaperSizeCombo.SelectedItem, String))
         ' 65200 is what TranslateCBtoHeaderFooter returns for any unlisted item, so such an item
@@ -114,7 +114,7 @@ Partial Public NotInheritable Class SpreadPageSetupFrm
 
     End Sub
 
-    Private Sub cmbrighthf_CBSelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmbrighthf_CBSelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles OrientationCombo.SelectedIndexChanged
         Dim mlh As String
         ' Footer counterpart of the header handler, reading OrientationCombo and TextBox1.
         mlh = TranslateCBtoHeaderFooter(CType(OrientationCombo.SelectedItem, String))
@@ -128,14 +128,14 @@ Partial Public NotInheritable Class SpreadPageSetupFrm
     End Sub
 
 
-    Private Sub lefthfcustom_Entered(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+    Private Sub lefthfcustom_Entered(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles TextBox2.TextChanged
         ' Custom text is trimmed here, while the combo handler above copies TextBox2.Text
         ' untrimmed.
         _headerText = StringTable.ReadString(469351) & Trim(TextBox2.Text)
     End Sub
 
 
-    Private Sub righthfcustom_Entered(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+    Private Sub righthfcustom_Entered(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles TextBox1.TextChanged
         _footerText = StringTable.ReadString(469351) & Trim(TextBox1.Text)
     End Sub
 

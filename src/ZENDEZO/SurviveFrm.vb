@@ -145,7 +145,7 @@ Partial Public NotInheritable Class SurviveFrm
 
 #Region "EXPAND COLLAPSE TAB SECTION"
 
-    Private Sub HeadingLineTopPanel1_CollapsToTopButt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HeadingLineTopPanel1_CollapsToTopButt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NcButton.Click
 
         Me.Close()
 
@@ -155,7 +155,7 @@ Partial Public NotInheritable Class SurviveFrm
 
 #Region " GEN_UCW_EVENTS "
 
-    Private Sub SplitContainer1_SplitterMoved(ByVal sender As System.Object, ByVal e As System.Windows.Forms.SplitterEventArgs)
+    Private Sub SplitContainer1_SplitterMoved(ByVal sender As System.Object, ByVal e As System.Windows.Forms.SplitterEventArgs) Handles MainSplitContainer.SplitterMoved
 
         ' Runs only after load finishes, so splitter changes made during setup are not clamped.
         If _isLoaded Then

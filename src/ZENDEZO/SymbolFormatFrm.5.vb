@@ -277,7 +277,7 @@ Partial Public NotInheritable Class SymbolFormatFrm
 		
 	End Sub
 	
-    Private Sub OnApplyClicked(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnApplyClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_ChangeAll.Click
 		
         Dim FillDescription As String
 
@@ -293,7 +293,7 @@ Partial Public NotInheritable Class SymbolFormatFrm
 		
 	End Sub
 	
-	Private Sub SyncGroupSymbols(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub SyncGroupSymbols(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Btn_CopyToDefaults.Click
 		
 		Dim i As Integer
 		

@@ -300,6 +300,8 @@ Partial Public NotInheritable Class SymbolFormatFrm
         Me.SplitButton8 = New RenlevoControls.SplitButton()
         Me.SplitButton63 = New RenlevoControls.SplitButton()
         Me.SplitButton = New RenlevoControls.SplitButton()
+        Me.Btn_ChangeAll = New RenlevoControls.ButtonNC()
+        Me.Btn_CopyToDefaults = New RenlevoControls.ButtonNC()
         Me.SuspendLayout()
         '
         'label82
@@ -1012,6 +1014,18 @@ Partial Public NotInheritable Class SymbolFormatFrm
         Me.SplitButton.Name = "SplitButton"
         Me.SplitButton.Location = New System.Drawing.Point(760, 370)
         Me.Controls.Add(Me.SplitButton)
+        '
+        'Btn_ChangeAll
+        '
+        Me.Btn_ChangeAll.Name = "Btn_ChangeAll"
+        Me.Btn_ChangeAll.Location = New System.Drawing.Point(760, 400)
+        Me.Controls.Add(Me.Btn_ChangeAll)
+        '
+        'Btn_CopyToDefaults
+        '
+        Me.Btn_CopyToDefaults.Name = "Btn_CopyToDefaults"
+        Me.Btn_CopyToDefaults.Location = New System.Drawing.Point(760, 430)
+        Me.Controls.Add(Me.Btn_CopyToDefaults)
         '
         'SymbolFormatFrm
         '

@@ -113,7 +113,7 @@ Partial Public NotInheritable Class ToolbarPopupFrm
 
     End Sub
 
-    Private Sub OnCancelClicked(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnCancelClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveButton.Click
         Me.Close()
     End Sub
 
@@ -165,14 +165,14 @@ Partial Public NotInheritable Class ToolbarPopupFrm
     End Property
 
 
-    Private Sub OnOkClicked(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnOkClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles CancelButton.Click
         'Close, so they can go back to the proper place in the menu
         Me.Close()
         ' The filter call comes after Close, once the popup has been told to close.
         AppHost.Forms.GetActiveForm().FilterSubs(3, _ownerForm)
     End Sub
 
-    Private Sub OnSubsToggled(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnSubsToggled(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShowPagesCheck.CheckedChanged
         ' Ignored while _closeRequested is False, so changes made from code during load do not
         ' refilter.
         If _closeRequested = True Then
@@ -184,7 +184,7 @@ Partial Public NotInheritable Class ToolbarPopupFrm
         End If
     End Sub
 
-    Private Sub OnHideSubsClicked(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnHideSubsClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrintCheck.CheckedChanged
         If _closeRequested = True Then
             AppHost.Forms.GetActiveForm().FilterSubs(4, _ownerForm)
         End If
@@ -218,20 +218,20 @@ Partial Public NotInheritable Class ToolbarPopupFrm
 
     End Sub
 
-    Private Sub OnCloseSelected(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnCloseSelected(ByVal sender As Object, ByVal e As System.EventArgs) Handles ResetButton.Click
         'Close, so they can go back to the proper place in the menu
         Me.Close()
         AppHost.Forms.GetActiveForm().FilterTabSubs(3, _ownerForm)
     End Sub
 
-    Private Sub OnSubsTabChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnSubsTabChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles AllPagesCheck.CheckedChanged
         If _closeRequested = True Then
             AppHost.Forms.GetActiveForm().FilterTabSubs(2, _ownerForm)
             ResizeToContent()
         End If
     End Sub
 
-    Private Sub OnOptionsClicked(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnOptionsClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles ConfirmButton.Click
         Me.Close()
         ' IsUpdateChecked is True only while the options dialog is open modally.
         GlobalSettings.IsUpdateChecked = True

@@ -24,31 +24,31 @@ Partial Public NotInheritable Class ToolbarPopupFrm
 	End Enum
 	
 	
-	Private Sub OnEditTransformZeroClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnEditTransformZeroClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles OpenButton.Click
 		' The popup closes before the grid command runs.
 		Close()
 		Reporting.AppHost.ActiveDataFactory.GetActiveForm().EditTransform(0, 0)
 	End Sub
 	
-	Private Sub OnEditTransformOneClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnEditTransformOneClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ExportButton.Click
 		Close()
 		Reporting.AppHost.ActiveDataFactory.GetActiveForm().EditTransform(0, 1)
 	End Sub
 	
-	Private Sub OnEditTransformTwoClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnEditTransformTwoClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles BrowseButton.Click
 		Close()
 		Reporting.AppHost.ActiveDataFactory.GetActiveForm().EditTransform(0, 2)
 	End Sub
 	
 	
-	Private Sub OnSetValueFifteenClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnSetValueFifteenClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ApplyButton.Click
 		Close()
 		Dim grid As GrdFrm = Reporting.AppHost.ActiveDataFactory.GetActiveForm()
 		Dim command As Integer = 15
 		grid.ExecuteEditCommand(command)
 	End Sub
 	
-	Private Sub OnAutoRecalcToggleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnAutoRecalcToggleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles HelpCheck.CheckedChanged
 		' Nothing happens unless _closeRequested is True.
 		If _closeRequested Then
 			Reporting.AppHost.ActiveDataFactory.GetActiveForm().ToggleAutoRecalcTransState()

@@ -9,7 +9,7 @@ Namespace ZENDEZO
 Partial Public Class TransformEditFrm
 	Inherits System.Windows.Forms.Form
 	
-    Private Sub EditMenu_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub EditMenu_Click(sender As System.Object, e As System.EventArgs) Handles UndoMenuItem.Click, RedoMenuItem.Click, CutMenuItem.Click, CopyMenuItem.Click, PasteMenuItem.Click, DeleteMenuItem.Click, SelectAllMenuItem.Click
         Try
             ' The sender's menu item is matched by its Name. Any exception from the box or the
             ' clipboard is swallowed, and the command simply ends.

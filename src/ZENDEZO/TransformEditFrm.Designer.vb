@@ -9,9 +9,7 @@ Partial Class TransformEditFrm
     Private Sub InitializeComponent()
         Me.Panel1 = New RenlevoControls.PanelNC()
         Me.Btn_Video = New RenlevoControls.ButtonOrange()
-        Me.ContextMenuStrip_Formula = New System.Windows.Forms.ContextMenuStrip()
         Me.CheckBox_Missing = New RenlevoControls.CheckBoxNC()
-        Me.cTextBox_Value = New System.Windows.Forms.RichTextBox()
         Me.Label_ParameterNameTag = New RenlevoControls.LabelNC()
         Me.Label_ParameterName = New RenlevoControls.LabelNC()
         Me.ListBox_Variables = New RenlevoControls.ListBoxNC()
@@ -757,9 +755,9 @@ Partial Class TransformEditFrm
         Me.Btn_Video.Name = "Btn_Video"
         Me.Controls.Add(Me.Btn_Video)
         '
-        'ContextMenuStrip_Formula
+        'ContextMenuStrip_Formula: the code's name of the formula box's menu
         '
-        Me.ContextMenuStrip_Formula.Name = "ContextMenuStrip_Formula"
+        Me.ContextMenuStrip_Formula = Me.FormulaMenu
         '
         '
         Me.Controls.Add(Me.FormBackPanel)
@@ -775,10 +773,9 @@ Partial Class TransformEditFrm
         Me.CheckBox_Missing.Name = "CheckBox_Missing"
         Me.Controls.Add(Me.CheckBox_Missing)
         '
-        'cTextBox_Value
+        'cTextBox_Value: the code's name of the formula box
         '
-        Me.cTextBox_Value.Name = "cTextBox_Value"
-        Me.Controls.Add(Me.cTextBox_Value)
+        Me.cTextBox_Value = Me.DescriptionBox
         '
         'Label_ParameterNameTag
         '

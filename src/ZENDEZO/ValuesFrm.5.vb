@@ -146,7 +146,7 @@ Partial Public NotInheritable Class ValuesFrm
     End Sub
 
 
-    Private Sub OnActionClicked(sender As Object, e As System.EventArgs)
+    Private Sub OnActionClicked(sender As Object, e As System.EventArgs) Handles RefreshTimer.Tick
         ' The timer is switched off before the refresh and is not switched back on in this
         ' handler.
         RefreshTimer.Enabled = False

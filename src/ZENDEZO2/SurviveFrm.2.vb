@@ -171,11 +171,11 @@ Partial Public NotInheritable Class SurviveFrm
 
     End Function
 	
-	Private Sub ResetSurvivalDefaults(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub ResetSurvivalDefaults(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonStudyResetStartTime.Click
 		InitPar(1)
 	End Sub
 	
-	Private Sub ResetRecurrenceDefaults(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub ResetRecurrenceDefaults(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSurvive.Click
 		InitPar(2)
 	End Sub
 End Class
