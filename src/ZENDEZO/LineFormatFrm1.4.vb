@@ -123,13 +123,13 @@ Partial Public NotInheritable Class LineFormatFrm1
 
 #End Region
 
-	Private Sub OnCancelClicked(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub OnCancelClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_Cancel.Click
 		DialogAccepted = False
 		Me.Close()
 
 	End Sub
 
-    Private Sub OnOkClicked(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnOkClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_OK.Click
         ' DialogAccepted stays False unless OK is clicked.
         DialogAccepted = True
         Me.Close()
@@ -210,7 +210,7 @@ Partial Public NotInheritable Class LineFormatFrm1
 
 	End Sub
 
-	Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs)
+	Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs) Handles SplitContainer1.SplitterMoved
 
 		If _isLoaded Then
             ' The splitter may be moved to shrink the panel but never past its starting distance.
@@ -339,7 +339,7 @@ Partial Public NotInheritable Class LineFormatFrm1
 	End Sub
 
 
-	Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles RefreshTimer.Tick
         ' The timer is turned off before any previews are drawn.
         RefreshTimer.Enabled = False
         ' Handlers are attached only when events are not suppressed; the previews are drawn either

@@ -804,9 +804,25 @@ Partial Class LineFormatFrm1
         Me.ButtonLine101.Location = New System.Drawing.Point(610, 460)
         Me.Controls.Add(Me.ButtonLine101)
         '
+        'Btn_OK
+        '
+        Me.Btn_OK = New System.Windows.Forms.Button()
+        Me.Btn_OK.Name = "Btn_OK"
+        Me.Btn_OK.Text = "OK"
+        Me.Btn_OK.Location = New System.Drawing.Point(580, 625)
+        Me.Controls.Add(Me.Btn_OK)
+        '
+        'Btn_Cancel
+        '
+        Me.Btn_Cancel = New System.Windows.Forms.Button()
+        Me.Btn_Cancel.Name = "Btn_Cancel"
+        Me.Btn_Cancel.Text = "Cancel"
+        Me.Btn_Cancel.Location = New System.Drawing.Point(670, 625)
+        Me.Controls.Add(Me.Btn_Cancel)
+        '
         'LineFormatFrm1
         '
-        Me.ClientSize = New System.Drawing.Size(770, 620)
+        Me.ClientSize = New System.Drawing.Size(770, 660)
         Me.Name = "LineFormatFrm1"
         Me.ResumeLayout(False)
     End Sub

@@ -251,7 +251,7 @@ Partial Public NotInheritable Class SymbolFormatFrm
         End If
         RefreshState()
     End Sub
-    Private Sub CloseButtonClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CloseButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_Cancel.Click
         ' Set before Close so the flag is already True while the closing events run and after the
         ' form is gone.
         _isLoaded = True

@@ -62,7 +62,7 @@ Partial Public NotInheritable Class SymbolFormatFrm
 		
 	End Sub
 
-	Private Sub OnCloseClicked(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub OnCloseClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_OK.Click
 		' _isLoaded is cleared before Close, so code checking the flag sees the form as gone even
 		' while closing is in progress.
 		_isLoaded = False
@@ -113,7 +113,7 @@ Partial Public NotInheritable Class SymbolFormatFrm
         MainSplitter = splitter
     End Sub
 
-    Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As SplitterEventArgs)
+    Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As SplitterEventArgs) Handles MainSplitter.SplitterMoved
 	
         If _isLoading Then
             ' The distance is capped at _lineIndex. For example, with _lineIndex = 200, a drag to
@@ -240,7 +240,7 @@ Partial Public NotInheritable Class SymbolFormatFrm
 		
 	End Sub
 	
-	Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer.Tick
 		' A Static local keeps its value between loads. The handlers are attached only on the
 		' first load, because attaching them again would make one click fire several times.
 		Static _isDirty As Boolean

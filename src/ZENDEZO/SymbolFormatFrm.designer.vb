@@ -1027,9 +1027,25 @@ Partial Public NotInheritable Class SymbolFormatFrm
         Me.Btn_CopyToDefaults.Location = New System.Drawing.Point(760, 430)
         Me.Controls.Add(Me.Btn_CopyToDefaults)
         '
+        'Btn_OK
+        '
+        Me.Btn_OK = New System.Windows.Forms.Button()
+        Me.Btn_OK.Name = "Btn_OK"
+        Me.Btn_OK.Text = "OK"
+        Me.Btn_OK.Location = New System.Drawing.Point(730, 625)
+        Me.Controls.Add(Me.Btn_OK)
+        '
+        'Btn_Cancel
+        '
+        Me.Btn_Cancel = New System.Windows.Forms.Button()
+        Me.Btn_Cancel.Name = "Btn_Cancel"
+        Me.Btn_Cancel.Text = "Cancel"
+        Me.Btn_Cancel.Location = New System.Drawing.Point(820, 625)
+        Me.Controls.Add(Me.Btn_Cancel)
+        '
         'SymbolFormatFrm
         '
-        Me.ClientSize = New System.Drawing.Size(920, 620)
+        Me.ClientSize = New System.Drawing.Size(920, 660)
         Me.Name = "SymbolFormatFrm"
         Me.ResumeLayout(False)
     End Sub

@@ -280,13 +280,13 @@ Partial Public NotInheritable Class ValuesFrm
         End With
     End Sub
 
-    Private Sub CancelButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CancelButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Cancel.Click
         ' _isActive reports after closing whether the edited groups should be kept.
         _isActive = False
         Me.Close()
     End Sub
 
-    Private Sub OkButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OkButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_OK.Click
         ' _isActive reports after closing whether the edited groups should be kept.
         _isActive = True
         Me.Close()
@@ -315,7 +315,7 @@ Partial Public NotInheritable Class ValuesFrm
     End Sub
 
     'Set the split when the splitter moved.
-    Private Sub SplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs)
+    Private Sub SplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs) Handles MainSplitContainer.SplitterMoved
         If Not _flag1 Then
             Exit Sub
         End If

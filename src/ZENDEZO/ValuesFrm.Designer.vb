@@ -918,9 +918,25 @@ Partial Public NotInheritable Class ValuesFrm
         Me.SpinBox53.Location = New System.Drawing.Point(760, 190)
         Me.Controls.Add(Me.SpinBox53)
         '
+        'Btn_OK
+        '
+        Me.Btn_OK = New System.Windows.Forms.Button()
+        Me.Btn_OK.Name = "Btn_OK"
+        Me.Btn_OK.Text = "OK"
+        Me.Btn_OK.Location = New System.Drawing.Point(730, 625)
+        Me.Controls.Add(Me.Btn_OK)
+        '
+        'Btn_Cancel
+        '
+        Me.Btn_Cancel = New System.Windows.Forms.Button()
+        Me.Btn_Cancel.Name = "Btn_Cancel"
+        Me.Btn_Cancel.Text = "Cancel"
+        Me.Btn_Cancel.Location = New System.Drawing.Point(820, 625)
+        Me.Controls.Add(Me.Btn_Cancel)
+        '
         'ValuesFrm
         '
-        Me.ClientSize = New System.Drawing.Size(920, 620)
+        Me.ClientSize = New System.Drawing.Size(920, 660)
         Me.Name = "ValuesFrm"
         '
         'headingUnderline1
