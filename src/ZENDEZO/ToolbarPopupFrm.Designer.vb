@@ -856,7 +856,7 @@ Partial Class ToolbarPopupFrm
     End Sub
 
 
-    Friend WithEvents ToolTipHint As RenlevoControls.ToolTipNC
+    Friend WithEvents ToolTipHint As System.Windows.Forms.ToolTip
     Friend WithEvents SizeCombo As ComboBoxNC
     Friend WithEvents ThemeCombo As ComboBoxNC
     Friend WithEvents OptionCheck As CheckBoxNC

@@ -1,6 +1,7 @@
 ''' <summary>
 ''' Edit > Undo in the data window after typing and after deleting a variable, run as the Edit
-''' menu's handler runs them (ExecuteEditCommand 9 for Undo, 4 for Delete).
+''' menu's handler runs them (ExecuteEditCommand 9 for Undo, 4 for Delete); and the data dialogs'
+''' buttons and lists as the user works them: variable selection, value label lists, the filter.
 ''' </summary>
 Public Class DataDialogsTests
 
@@ -44,12 +45,121 @@ Public Class DataDialogsTests
         grd.Sheet.ClearRange(0, 0, grd.Sheet.RowCount, grd.Sheet.ColumnCount, True)
     End Sub
 
+    ''' <summary>
+    ''' The variable selection dialog as a panel's variable box opens it (VarSelFrm.PromptForVariable,
+    ''' several variables allowed): the user picks X2 to X4 in the available list and moves them with
+    ''' the move button, picks X4 in the selected list and moves it to the top, and presses OK; the
+    ''' box gets the selected list in its order. The lists paint their rows with the blank check-box
+    ''' icons, which is where their painting stops.
+    ''' </summary>
+    <Fact>
+    Public Sub VariableDialogMovesThePickedVariablesAndOrdersThem()
+        Dim grd As ZENDEZO.GrdFrm = ProcedureRun.NewDataFile()
+        Dim chosen As String = ""
+        Dim moved, reordered As String()
+        ProcedureRun.WithDialog(Of ZENDEZO.VarSelFrm)(
+            Sub() ZENDEZO.VarSelFrm.PromptForVariable(chosen, True, False, "", "", grd),
+            Sub(dialog)
+                For Each row As Integer In {1, 2, 3}
+                    dialog.SelectionListBox.SetSelected(row, True)
+                Next
+                dialog.CloseButton.PerformClick()
+                moved = dialog.SecondaryListBox.Items.Cast(Of String)().ToArray()
+                dialog.SecondaryListBox.ClearSelected()
+                dialog.SecondaryListBox.SetSelected(2, True)
+                dialog.ResetButton.PerformClick()
+                reordered = dialog.SecondaryListBox.Items.Cast(Of String)().ToArray()
+                dialog.SecondaryButton.PerformClick()
+            End Sub,
+            Function(dialog) dialog.SelectionListBox.Items.Count > 0)
+
+        Assert.Equal({"X2", "X3", "X4"}, moved)
+        Assert.Equal({"X4", "X2", "X3"}, reordered)
+        Assert.Equal("X4,X2,X3", chosen)
+    End Sub
+
+    ''' <summary>
+    ''' Data > Value Labels > List Manager (ValueLabelFrm in its list mode) over a data file with the
+    ''' lists Sex and Grade: picking Grade shows its value and label in the grid; the copy button adds
+    ''' a numbered copy of it to the list and to the file's lists, and the delete button, answered Yes,
+    ''' takes Sex out of both.
+    ''' </summary>
+    <Fact>
+    Public Sub ValueLabelListManagerAddsACopyAndRemovesAList()
+        Dim grd As ZENDEZO.GrdFrm = ProcedureRun.NewDataFile()
+        GlobalSettings.CurrentFileInfoType.Name = New String(10) {}
+        Dim lists(2) As AppEnums.ValueLabelListType
+        lists(1) = New AppEnums.ValueLabelListType With {.Name = "Sex", .NumValueLabels = 2, .Values = {"", "1", "2"}, .Labels = {"", "Male", "Female"}}
+        lists(2) = New AppEnums.ValueLabelListType With {.Name = "Grade", .NumValueLabels = 1, .Values = {"", "1"}, .Labels = {"", "A"}}
+        grd._exportOptions.Lists = lists
+        grd._exportOptions.Count = 2
+        Dim shown As String = ""
+        Dim added, removed As String()
+        Dim manager As New ZENDEZO.ValueLabelFrm(grd)
+        ProcedureRun.WithDialog(Of ZENDEZO.ValueLabelFrm)(
+            Sub() manager.ShowDialog(),
+            Sub(dialog)
+                dialog.ItemList.SelectedIndex = 1
+                shown = CStr(dialog.DataSheet.GetValue(0, 0)) & "=" & CStr(dialog.DataSheet.GetValue(0, 1))
+                dialog.SaveButton.PerformClick()
+                added = dialog.ItemList.Items.Cast(Of String)().ToArray()
+                dialog.ItemList.SelectedIndex = 0
+                AnswerFirstButton(Sub() dialog.CancelButton.PerformClick())
+                removed = dialog.ItemList.Items.Cast(Of String)().ToArray()
+                dialog.SecondButton.PerformClick()
+            End Sub)
+        manager.Dispose()
+
+        Assert.Equal("1=A", shown)
+        Assert.Equal({"Sex", "Grade", "1Grade"}, added)
+        Assert.Equal({"Grade", "1Grade"}, removed)
+        Assert.Equal(2, grd._exportOptions.Count)
+        Assert.Equal({"Grade", "1Grade"}, {grd._exportOptions.Lists(1).Name, grd._exportOptions.Lists(2).Name})
+    End Sub
+
+    ''' <summary>
+    ''' Data > Filter > Edit with no condition yet (GrdFrm.EditFilter -1 adds one typed condition):
+    ''' the user types X1 > 2 into the condition's box and the condition list shows it.
+    ''' </summary>
+    <Fact>
+    Public Sub FilterDialogListsTheConditionTheUserTypes()
+        Dim grd As ZENDEZO.GrdFrm = ProcedureRun.NewDataFile()
+        Dim listed As String = ""
+        ProcedureRun.WithDialog(Of ZENDEZO.FilterEditFrmNew)(
+            Sub() grd.EditFilter(-1, grd),
+            Sub(dialog)
+                dialog.NotesBox.Text = "X1 > 2"
+                listed = CStr(dialog.OptionsListBox.SelectedItem)
+                dialog.ActionButton.PerformClick()
+            End Sub)
+
+        Assert.Equal("X1 > 2", listed)
+    End Sub
+
     ''' <summary>Types text into a cell through the grid's editor and leaves the cell with Enter.</summary>
     Private Shared Sub TypeValue(ByVal grd As ZENDEZO.GrdFrm, ByVal row As Integer, ByVal column As Integer, ByVal text As String)
         grd.Sheet.SetActiveCell(row, column)
         grd.PreviewSpread.StartCellEditing(text.Substring(0, 1), True)
         grd.PreviewSpread.EditingControl.Text = text
         grd.PreviewSpread.StopCellEditing()
+    End Sub
+
+    ''' <summary>Runs act, answering the message box it raises with the box's first button (Yes).</summary>
+    Private Shared Sub AnswerFirstButton(ByVal act As Action)
+        Dim answer As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler answer.Tick,
+            Sub()
+                Dim box As System.Windows.Forms.Form = System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
+                If box Is Nothing Then Return
+                answer.Stop()
+                box.Controls.OfType(Of System.Windows.Forms.Button)().First().PerformClick()
+            End Sub
+        answer.Start()
+        Try
+            act()
+        Finally
+            answer.Dispose()
+        End Try
     End Sub
 
 End Class

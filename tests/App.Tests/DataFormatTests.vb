@@ -2,7 +2,8 @@
 ''' The data window's column data-type and format dialog (DataTypeFormatFrm, which the data window's
 ''' Variable Info menu opens through AppHost.ActiveDataFactory.GetFormatForm): the user picks the
 ''' number type, the number style and its decimal places for the active column and presses OK, and
-''' the column's variable information in the data window holds the new format.
+''' the column's variable information in the data window holds the new format; and the plots'
+''' number format dialog.
 ''' </summary>
 Public Class DataFormatTests
 
@@ -40,6 +41,33 @@ Public Class DataFormatTests
 
         Assert.Equal(Values.DataKind.Secondary, GlobalSettings.ProcedureRecords(3))
         Assert.IsType(Of AppEnums.FilterState)(grd.Sheet.Columns(2).CellType)
+    End Sub
+
+    ''' <summary>
+    ''' A plot's number format dialog (NumberFormatFrm as AxisHelper.EditNumberFormat opens it for an
+    ''' axis) on a custom format: the user types #,##0.00 and the samples show 12345.678901,
+    ''' -98765.432109 and 0 in it; OK gives the axis the typed format. The number, currency,
+    ''' percentage and scientific categories build their format from a digit the hidden store keeps
+    ''' (ListSamples.BuildIndent), so their samples stop there.
+    ''' </summary>
+    <Fact>
+    Public Sub NumberFormatDialogShowsTheSamplesOfATypedFormat()
+        ProcedureRun.NewDataFile()
+        ProcedureRun.SetPlotDefaults()
+        Dim axisFormat As LegendStructures.NumberFormatStructure
+        axisFormat.NumFormatCategory = ZENDEZO.Enums._NumFormatCategory.Custom
+        axisFormat.CustomNumFormatString = "0"
+        Dim samples As String() = Nothing
+        ProcedureRun.WithDialog(Of ZENDEZO.NumberFormatFrm)(
+            Sub() AxisHelper.EditNumberFormat("", axisFormat, ZENDEZO.Enums._FormType.SurfacePlot3DFrm),
+            Sub(dialog)
+                dialog.DecimalsTextBox.Text = "#,##0.00"
+                samples = {dialog.ExampleLabel.Text, dialog.NoteLabel.Text, dialog.CaptionLabel.Text}
+                dialog.OkButton.PerformClick()
+            End Sub)
+
+        Assert.Equal({Format(12345.678901, "#,##0.00"), Format(-98765.432109, "#,##0.00"), Format(0, "#,##0.00")}, samples)
+        Assert.Equal("#,##0.00", axisFormat.CustomNumFormatString)
     End Sub
 
     ''' <summary>

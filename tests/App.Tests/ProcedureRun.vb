@@ -123,4 +123,39 @@ Friend Module ProcedureRun
         GlobalSettings.PageDimension.FillSymbols()
     End Sub
 
+    ''' <summary>
+    ''' Runs showDialog, a call that makes and shows one of the program's modal dialogs of type T, and
+    ''' once that dialog is on screen (and ready says it is filled) runs act on it as the user would.
+    ''' Faults that the program's own handlers raise meanwhile (a list painting a blank icon) are kept
+    ''' rather than shown, and given; a fault of act closes the dialog and is thrown after the call.
+    ''' </summary>
+    Friend Function WithDialog(Of T As System.Windows.Forms.Form)(ByVal showDialog As Action, ByVal act As Action(Of T), Optional ByVal ready As Func(Of T, Boolean) = Nothing) As List(Of Exception)
+        Dim faults As New List(Of Exception)
+        Dim actFault As Exception = Nothing
+        Dim keep As Threading.ThreadExceptionEventHandler = Sub(sender, e) faults.Add(e.Exception)
+        Dim wait As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler wait.Tick,
+            Sub()
+                Dim dialog As T = System.Windows.Forms.Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+                If dialog Is Nothing OrElse (ready IsNot Nothing AndAlso Not ready(dialog)) Then Return
+                wait.Stop()
+                Try
+                    act(dialog)
+                Catch ex As Exception
+                    actFault = ex
+                    dialog.Close()
+                End Try
+            End Sub
+        AddHandler System.Windows.Forms.Application.ThreadException, keep
+        Try
+            wait.Start()
+            showDialog()
+        Finally
+            wait.Dispose()
+            RemoveHandler System.Windows.Forms.Application.ThreadException, keep
+        End Try
+        If actFault IsNot Nothing Then Throw New InvalidOperationException("In the dialog: " & actFault.Message, actFault)
+        Return faults
+    End Function
+
 End Module
