@@ -30,6 +30,7 @@ Partial Public NotInheritable Class SurviveFrm
 
             Reporting.ImageFactory.SetTabHelpTxt(Me, 762, 815, 539, 815, NcTabControl.SelectedIndex, 0)
             Tab_Selected()
+            CreateTextBoxArray()
 
             Reporting.StyleMapper.AttachHoverHandlers(Me, Reporting.StyleMapper.ControlPosition.Primary)
             Reporting.ToolTipHelper.SetToolTip(ToolTipNC1, Me)

@@ -1,7 +1,7 @@
 ''' <summary>
 ''' The data window's fill tool (Data > Fill, ExecuteEditCommand 17) opens its dialog over the data
 ''' window, and OK fills the chosen variable with what the user set, as one undo step, into the
-''' cells the user sees.
+''' cells the user sees; and the survival parameter calculator.
 ''' </summary>
 Public Class DataToolsTests
 
@@ -72,6 +72,59 @@ Public Class DataToolsTests
             End Sub)
         Assert.Equal({1.0, 1.0, 1.5, 1.5, 2.0, 2.0, 1.0}, Column(grd, 4, 7))
         grd.Sheet.ClearRange(0, 0, grd.Sheet.RowCount, grd.Sheet.ColumnCount, True)
+    End Sub
+
+    ''' <summary>
+    ''' The fill dialog's variable button opens the variable dialog; the variable the user moves into
+    ''' its selected list there (X4, while the data window stands in X2) is the one the fill writes.
+    ''' </summary>
+    <Fact>
+    Public Sub FillDialogsVariableButtonChoosesTheVariableToFill()
+        Dim grd As ZENDEZO.GrdFrm = ProcedureRun.NewDataFile()
+        grd.Sheet.SetActiveCell(0, 1)
+        RunFill(grd,
+            Sub(d)
+                ProcedureRun.WithDialog(Of ZENDEZO.VarSelFrm)(
+                    Sub() d.SaveButton.PerformClick(),
+                    Sub(variables)
+                        variables.SelectionListBox.SetSelected(3, True)
+                        variables.CloseButton.PerformClick()
+                        variables.SecondaryButton.PerformClick()
+                    End Sub,
+                    Function(variables) variables.SelectionListBox.Items.Count > 0)
+                d.FirstRadioButton.Checked = True
+                d.SeventhComboBox.Text = "1"
+                d.FourthComboBox.Text = "1"
+                d.EighthComboBox.SelectedIndex = 0
+                d.ThirdComboBox.Text = "1"
+                d.FifthRadioButton.Checked = True
+                d.SixthComboBox.Text = "3"
+            End Sub)
+
+        Assert.Equal({1.0, 2.0, 3.0}, Column(grd, 3, 3))
+        Assert.Null(grd.Sheet.GetValue(0, 1))
+        grd.Sheet.ClearRange(0, 0, grd.Sheet.RowCount, grd.Sheet.ColumnCount, True)
+    End Sub
+
+    ''' <summary>
+    ''' The survival parameter calculator (SurviveFrm, as RangeSolver.OpenPanel shows it): its load
+    ''' fills the study tab with the defaults and hooks the boxes, so a hazard rate of 0.5 gives the
+    ''' median survival ln 2 / 0.5; the tab's reset button puts the defaults back.
+    ''' </summary>
+    <Fact>
+    Public Sub SurvivalCalculatorRecalculatesAndResetsItsDefaults()
+        ProcedureRun.NewDataFile()
+        Dim calculator As ZENDEZO.SurviveFrm = AppHost.Forms.GetSurviveForm()
+        ChartHelpers.ShowAndRestoreForm(calculator)
+        Try
+            calculator.NcTextBoxEight.Text = "0.5"
+            Assert.Equal(Math.Log(2) / 0.5, CDbl(calculator.NcTextBoxTwelve.Text), 12)
+            calculator.ButtonStudyResetStartTime.PerformClick()
+            Assert.Equal(CStr(0.693147180559945), calculator.NcTextBoxEight.Text)
+            Assert.Equal("1", calculator.NcTextBoxTwelve.Text)
+        Finally
+            calculator.Close()
+        End Try
     End Sub
 
     ''' <summary>Data > Fill: the user sets the dialog's choices from row 1, presses OK, then Cancel.</summary>

@@ -40,8 +40,9 @@ Public Class FormatDialogTests
     End Sub
 
     ''' <summary>
-    ''' The symbol format dialog's change-all button opens the same dialog in change-all mode
-    ''' (AxisHelper.ShowSymbol3DFormForImages): only the ticked properties reach groups 1 to
+    ''' The 3D plots' symbol format dialog (SymbolFormatFrm, as AxisHelper.ShowSymbolFormatDialog opens
+    ''' it with the alternate images): its change-all button opens the symbol dialog in change-all mode,
+    ''' and after OK there and OK in the format dialog only the ticked properties reach groups 1 to
     ''' DefaultStartIndex; unticked ones and group 0 keep their own values.
     ''' </summary>
     <Fact>
@@ -49,22 +50,25 @@ Public Class FormatDialogTests
         StartSymbolTables()
         Dim last As Integer = GlobalSettings.DefaultStartIndex
         Dim groups As LegendStructures.SymbolGroupsStructure
-        ReDim groups.Group(last)
-        Dim buttons(last) As RenlevoControls.SplitButton
-        For g As Integer = 0 To last
+        ReDim groups.Group(GlobalSettings.DefaultEndIndex)
+        For g As Integer = 0 To GlobalSettings.DefaultEndIndex
             AxisHelper.ConfigureSymbol(groups.Group(g), ZENDEZO.Enums._SymbolShapes.Circle, System.Drawing.Color.Red)
-            buttons(g) = New RenlevoControls.SplitButton With {.Image = New System.Drawing.Bitmap(24, 24)}
         Next
         Dim fills As LegendStructures.FillGroupsStructure
-        Dim dialog As ZENDEZO.Symbol3DFrm = AppHost.Forms.Symbol3DFrm
-        AddHandler dialog.Shown,
-            Sub()
-                ' Size ticked and set to 150; the change-all symbol's own shape (XYPoint) stays unticked.
-                dialog.CheckBox3.Checked = True
-                dialog.SpinBox1.Value = 150
-                dialog.Button1.PerformClick()
-            End Sub
-        AxisHelper.ShowSymbol3DFormForImages("", buttons, groups, "", fills, False, ZENDEZO.Enums._FormType.SymbolFormatFrm)
+        ProcedureRun.WithDialog(Of ZENDEZO.SymbolFormatFrm)(
+            Sub() AxisHelper.ShowSymbolFormatDialog("", groups, False, "", CType(0, ZENDEZO.Enums._SourceType), fills, ZENDEZO.Enums._FormType.SurfacePlot3DFrm, True),
+            Sub(format)
+                ProcedureRun.WithDialog(Of ZENDEZO.Symbol3DFrm)(
+                    Sub() format.Btn_ChangeAll.PerformClick(),
+                    Sub(dialog)
+                        ' Size ticked and set to 150; the change-all symbol's own shape (XYPoint) stays unticked.
+                        dialog.CheckBox3.Checked = True
+                        dialog.SpinBox1.Value = 150
+                        dialog.Button1.PerformClick()
+                    End Sub)
+                format.Btn_OK.PerformClick()
+            End Sub,
+            Function(format) Not format.Timer.Enabled)
 
         For Each g As Integer In {1, 50, last}
             Assert.Equal(150.0F, groups.Group(g).PcntSize)
