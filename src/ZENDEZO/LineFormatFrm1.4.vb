@@ -123,13 +123,13 @@ Partial Public NotInheritable Class LineFormatFrm1
 
 #End Region
 
-	Private Sub OnCancelClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_Cancel.Click
+	Private Sub OnCancelClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_OK.Click
 		DialogAccepted = False
 		Me.Close()
 
 	End Sub
 
-    Private Sub OnOkClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_OK.Click
+    Private Sub OnOkClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_Cancel.Click
         ' DialogAccepted stays False unless OK is clicked.
         DialogAccepted = True
         Me.Close()

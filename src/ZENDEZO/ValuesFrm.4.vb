@@ -280,13 +280,13 @@ Partial Public NotInheritable Class ValuesFrm
         End With
     End Sub
 
-    Private Sub CancelButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Cancel.Click
+    Private Sub CancelButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_OK.Click
         ' _isActive reports after closing whether the edited groups should be kept.
         _isActive = False
         Me.Close()
     End Sub
 
-    Private Sub OkButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_OK.Click
+    Private Sub OkButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Cancel.Click
         ' _isActive reports after closing whether the edited groups should be kept.
         _isActive = True
         Me.Close()
