@@ -173,6 +173,7 @@ Partial Class LineFormatFrm1
         Me.SpinAddStart = New RenlevoControls.SpinBoxNC()
         Me.SpinAddEnd = New RenlevoControls.SpinBoxNC()
         Me.ButtonCopyToDefaults = New RenlevoControls.ButtonNC()
+        Me.Btn_ChangeAll = New RenlevoControls.ButtonNC()
         Me.MenuFile = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuResetLinesDefaults = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuLoadLines = New System.Windows.Forms.ToolStripMenuItem()
@@ -756,6 +757,12 @@ Partial Class LineFormatFrm1
         Me.ButtonCopyToDefaults.Location = New System.Drawing.Point(610, 430)
         Me.Controls.Add(Me.ButtonCopyToDefaults)
         '
+        'Btn_ChangeAll
+        '
+        Me.Btn_ChangeAll.Name = "Btn_ChangeAll"
+        Me.Btn_ChangeAll.Location = New System.Drawing.Point(610, 490)
+        Me.Controls.Add(Me.Btn_ChangeAll)
+        '
         'MenuFile
         '
         Me.MenuStrip1.Items.Add(Me.MenuFile)
@@ -797,9 +804,25 @@ Partial Class LineFormatFrm1
         Me.ButtonLine101.Location = New System.Drawing.Point(610, 460)
         Me.Controls.Add(Me.ButtonLine101)
         '
+        'Btn_OK
+        '
+        Me.Btn_OK = New System.Windows.Forms.Button()
+        Me.Btn_OK.Name = "Btn_OK"
+        Me.Btn_OK.Text = "OK"
+        Me.Btn_OK.Location = New System.Drawing.Point(580, 625)
+        Me.Controls.Add(Me.Btn_OK)
+        '
+        'Btn_Cancel
+        '
+        Me.Btn_Cancel = New System.Windows.Forms.Button()
+        Me.Btn_Cancel.Name = "Btn_Cancel"
+        Me.Btn_Cancel.Text = "Cancel"
+        Me.Btn_Cancel.Location = New System.Drawing.Point(670, 625)
+        Me.Controls.Add(Me.Btn_Cancel)
+        '
         'LineFormatFrm1
         '
-        Me.ClientSize = New System.Drawing.Size(770, 620)
+        Me.ClientSize = New System.Drawing.Size(770, 660)
         Me.Name = "LineFormatFrm1"
         Me.ResumeLayout(False)
     End Sub

@@ -300,6 +300,8 @@ Partial Public NotInheritable Class SymbolFormatFrm
         Me.SplitButton8 = New RenlevoControls.SplitButton()
         Me.SplitButton63 = New RenlevoControls.SplitButton()
         Me.SplitButton = New RenlevoControls.SplitButton()
+        Me.Btn_ChangeAll = New RenlevoControls.ButtonNC()
+        Me.Btn_CopyToDefaults = New RenlevoControls.ButtonNC()
         Me.SuspendLayout()
         '
         'label82
@@ -1013,9 +1015,37 @@ Partial Public NotInheritable Class SymbolFormatFrm
         Me.SplitButton.Location = New System.Drawing.Point(760, 370)
         Me.Controls.Add(Me.SplitButton)
         '
+        'Btn_ChangeAll
+        '
+        Me.Btn_ChangeAll.Name = "Btn_ChangeAll"
+        Me.Btn_ChangeAll.Location = New System.Drawing.Point(760, 400)
+        Me.Controls.Add(Me.Btn_ChangeAll)
+        '
+        'Btn_CopyToDefaults
+        '
+        Me.Btn_CopyToDefaults.Name = "Btn_CopyToDefaults"
+        Me.Btn_CopyToDefaults.Location = New System.Drawing.Point(760, 430)
+        Me.Controls.Add(Me.Btn_CopyToDefaults)
+        '
+        'Btn_OK
+        '
+        Me.Btn_OK = New System.Windows.Forms.Button()
+        Me.Btn_OK.Name = "Btn_OK"
+        Me.Btn_OK.Text = "OK"
+        Me.Btn_OK.Location = New System.Drawing.Point(730, 625)
+        Me.Controls.Add(Me.Btn_OK)
+        '
+        'Btn_Cancel
+        '
+        Me.Btn_Cancel = New System.Windows.Forms.Button()
+        Me.Btn_Cancel.Name = "Btn_Cancel"
+        Me.Btn_Cancel.Text = "Cancel"
+        Me.Btn_Cancel.Location = New System.Drawing.Point(820, 625)
+        Me.Controls.Add(Me.Btn_Cancel)
+        '
         'SymbolFormatFrm
         '
-        Me.ClientSize = New System.Drawing.Size(920, 620)
+        Me.ClientSize = New System.Drawing.Size(920, 660)
         Me.Name = "SymbolFormatFrm"
         Me.ResumeLayout(False)
     End Sub

@@ -9,7 +9,7 @@ Namespace ZENDEZO
 Partial Public Class TransformEditFrm
 	Inherits System.Windows.Forms.Form
 	
-    Private Sub EditMenu_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub EditMenu_Click(sender As System.Object, e As System.EventArgs) Handles UndoMenuItem.Click, RedoMenuItem.Click, CutMenuItem.Click, CopyMenuItem.Click, PasteMenuItem.Click, DeleteMenuItem.Click, SelectAllMenuItem.Click
         Try
             ' The sender's menu item is matched by its Name. Any exception from the box or the
             ' clipboard is swallowed, and the command simply ends.
@@ -375,9 +375,9 @@ Private Sub BuildOutputText()
         Doc.Text = Doc.Text & StringTable.ReadString(478761) & NIFThenArgs
     End If
 
-    Dim previewBox As RichTextBox = previewBox
+    Dim previewBox As RichTextBox = Me.previewBox
     StyleMapper.RenderDocument(previewBox, Doc)
-    previewBox = previewBox
+    Me.previewBox = previewBox
 
     previewBox.Refresh()
 
