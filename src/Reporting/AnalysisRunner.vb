@@ -131,7 +131,7 @@ Namespace Reporting
 DoneLbl:
             AutoReportModule.RestoreOutputView(True)
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
-            State.Tracker.Finish()
+            State.SubjectFile.Close()
             PathHelper.CloseFile(State.FileNumber)
 
             Exit Sub

@@ -161,7 +161,7 @@ L0:
 
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
-        state.Plots.Release()
+        state.SubjectFile.Close()
 
         PathHelper.CleanupFile(state.MetaFileName)
         Exit Sub

@@ -16,8 +16,8 @@ Partial Module LogLinearModels
         Public Alpha As Double
         Public AlphaText As String
         Public AN As TslsDefinitions.P2ScoreType
-        Public AnAlpha1 As Double
-        Public AnAlpha2 As Double
+        Public AnAlpha1 As String
+        Public AnAlpha2 As String
         Public AnalysisID As Integer
         Public And_ As Integer
         Public anj As Integer
@@ -1022,10 +1022,6 @@ Partial Module LogLinearModels
             Public Group2Rest As Double
             Public Group2Total As Double
             Public MaxN As Double
-            Public N11 As Double
-            Public N12 As Double
-            Public N21 As Double
-            Public N22 As Double
             Public NReps As Double
             Public ObsLine1 As Double
             Public ObsLine2 As Double
@@ -1034,10 +1030,6 @@ Partial Module LogLinearModels
             Public ObsTotalLine5 As Double
             Public ObsTotalLine6 As Double
             Public ObsTotalLine7 As Double
-            Public P11 As Double
-            Public P12 As Double
-            Public P21 As Double
-            Public P22 As Double
             Public Restrict As Double
             Public ScanLimit As Double
             Public StartOrder As Double

@@ -28,7 +28,7 @@ Partial Module MixedModelData
         Dim ConfidenceLevel As Double
         Dim ContrastTests() As LogLinearModels.LinTestType
         Dim ContrastVars() As Factors.FactorType
-        Dim Convergence As Object
+        Dim Convergence As PrecisionRecord
         Dim ConvergencePrecision As Double
         Dim CorrStartIndex As Integer
         Dim CorrStarts() As Double
@@ -56,7 +56,6 @@ Partial Module MixedModelData
         Dim DistributionIndexLink As Integer
         Dim EffectPatterns() As String
         Dim EffectSettings() As Integer
-        Dim ErrMsg As String
         Dim ErrorMessage As String
         Dim EstLevel As Integer
         Dim EstimationMethod As Integer
@@ -70,7 +69,7 @@ Partial Module MixedModelData
         Dim FigTitInfStatIntegr As String
         Dim FileNumber As Integer
         Dim FilterVars() As Factors.FactorType
-        Dim Fitting As Object
+        Dim Fitting As FittingRecord
         Dim FixedModel As LogLinearModels.MdlModelType
         Dim FixedTerm As ModelTerm
         Dim FlagsA() As Integer
@@ -79,7 +78,7 @@ Partial Module MixedModelData
         Dim FormError As String
         Dim FormatStrings() As String
         Dim Formats() As String
-        Dim Formatter As Object
+        Dim Formatter As PrecisionRecord
         Dim FrequencyVar As Factors.FactorType
         Dim FullModel As LogLinearModels.MdlModelType
         Dim FullModelFlag As Integer
@@ -98,17 +97,17 @@ Partial Module MixedModelData
         Dim HasBeta As Integer
         Dim HasGroupDeviation As Integer
         Dim History As Object
-        Dim InfStatIntTXX As Object
-        Dim InfStatMxMSpec As Object
+        Dim InfStatIntTXX As TolerancesRecord
+        Dim InfStatMxMSpec As MxMSpecRecord
         Dim InfStatPVSSLab() As String
-        Dim InfStatPVSSRows() As Integer
+        Dim InfStatPVSSRows() As String
         Dim InitEst As Factors.FactorType
         Dim InitialScale As Double
         Dim InvTolerance As Double
         Dim IsDeterministic As Integer
         Dim IterInfo As Object
         Dim IterMethod As Integer
-        Dim Iteration As Object
+        Dim Iteration As IterationRecord
         Dim IterationLimit As Double
         Dim LabelFormat As Integer
         Dim LabelOption As Integer
@@ -116,7 +115,7 @@ Partial Module MixedModelData
         Dim Level2GroupVar As Integer
         Dim Level3GroupVar As Integer
         Dim Likelihood() As MxM_PoolType
-        Dim Limits As Object
+        Dim Limits As LimitsRecord
         Dim LinTests() As LogLinearModels.LinTestType
         Dim LsMeans As Integer
         Dim MCollection() As SplitInfo
@@ -124,7 +123,6 @@ Partial Module MixedModelData
         Dim MSE As Double
         Dim MainTerm As ModelTerm
         Dim MakePlots As Integer
-        Dim Matrices As Object
         Dim MaxLikeIndex As Integer
         Dim MaxLikePool As Integer
         Dim MaxLikelihood As Double
@@ -185,7 +183,7 @@ Partial Module MixedModelData
         Dim NumZ As Integer
         Dim OneWayPlotCount As Integer
         Dim OneWayPlotNames() As String
-        Dim Optim As Object
+        Dim Optim As OptimRecord
         Dim OptimizationLevel As Integer
         Dim Option128 As Integer
         Dim Option135 As Integer
@@ -217,11 +215,10 @@ Partial Module MixedModelData
         Dim PatternMode As Integer
         Dim PatternVar As Factors.FactorType
         Dim PlotRange As Object
-        Dim Plots As Object
         Dim Pool() As MxM_PoolType
         Dim PoolInfo As Object
-        Dim Power As Object
-        Dim PowerCalc As Object
+        Dim Power As PowerRecord
+        Dim PowerCalc As PrecisionRecord
         Dim PowerLnk As Factors.FactorType
         Dim Proc As PlotStructures.MRType
         Dim RBar As Double
@@ -292,7 +289,7 @@ Partial Module MixedModelData
         Dim SlopeVar As Factors.FactorType
         Dim SlopeVariable As Integer
         Dim Sol() As Integer
-        Dim Solver As Object
+        Dim Solver As SolverRecord
         Dim SpreadGroups() As Integer
         Dim StartHy As MxM_SData2Type
         Dim StartIndex As Integer
@@ -305,7 +302,6 @@ Partial Module MixedModelData
         Dim StatSampSizeOrEffCase As Integer
         Dim StatTails As Integer
         Dim StatTests As Integer
-        Dim StatusString As String
         Dim StepHalvings As Integer
         Dim StopFlag As Integer
         Dim SubjectFile As DataSession
@@ -329,7 +325,6 @@ Partial Module MixedModelData
         Dim Timing As Object
         Dim TotalObs As Integer
         Dim TotalXs As Integer
-        Dim Tracker As Object
         Dim TransformOn As Integer
         Dim TwoWayPlotCount As Integer
         Dim TwoWayPlotNames() As String
@@ -344,7 +339,7 @@ Partial Module MixedModelData
         Dim UseMeanTypeNI As Integer
         Dim UseNumGrid As Integer
         Dim UsePowerEst As Integer
-        Dim UsePrecLinIterInt As Object
+        Dim UsePrecLinIterInt As PrecisionRecord
         Dim UseStatInfo As Integer
         Dim UseStatTests As Integer
         Dim UseTransIfNeed As Integer
@@ -373,6 +368,82 @@ Partial Module MixedModelData
         Dim df As Double
         Dim ePowLN As Double
         Dim pPowLN As Double
+
+        ''' <summary>The run's error text, which ModelRunner and AnalysisRunner read as StatusString and ModelLoader sets as ErrMsg.</summary>
+        Public Property StatusString As String
+            Get
+                Return ErrorMessage
+            End Get
+            Set(value As String)
+                ErrorMessage = value
+            End Set
+        End Property
+        Public Property ErrMsg As String
+            Get
+                Return ErrorMessage
+            End Get
+            Set(value As String)
+                ErrorMessage = value
+            End Set
+        End Property
+    End Structure
+
+    ''' <summary>The limits ModelConfigLoader reads from panels 49, 200 and 198, with the scale of panel 201.</summary>
+    Public Structure LimitsRecord
+        Dim Value49, Value200, Value198, ScaleValue As Double
+    End Structure
+
+    ''' <summary>The iteration settings ModelConfigLoader reads from panels 45 to 48, 53 (or 228), 110, 198 and 200.</summary>
+    Public Structure IterationRecord
+        Dim StartValue, StepCount, MaxCount As Integer
+        Dim Value46, Value200, Value198, Value45, Value47, Seed, Value48, Value53 As Double
+        Dim RandomState As Boolean
+    End Structure
+
+    ''' <summary>ModelLoader's limits from panels 49, 200 and 198, with the scale of panel 201.</summary>
+    Public Structure TolerancesRecord
+        Dim Tol, Prec As Integer
+        Dim Iter, AdjustedAlpha As Double
+    End Structure
+
+    ''' <summary>ModelLoader's iteration settings from panels 45 to 48, 53 (or 228), 110, 198 and 200.</summary>
+    Public Structure MxMSpecRecord
+        Dim NumMxMTerms, MxMType, MaxIters, ConvTol, Prec, NIter As Integer
+        Dim Or_A_Tol, UsedLikelihood, Diff_h, StepDiff, PrecOneDim, NIterOneDim As Double
+    End Structure
+
+    ''' <summary>LinearModelReport's limits from panels 49, 200 and 198, with the scale of panel 201.</summary>
+    Public Structure SolverRecord
+        Dim MaxIterations, MaxHalvings As Integer
+        Dim Tolerance, Scale As Double
+    End Structure
+
+    ''' <summary>LinearModelReport's iteration settings from panels 45 to 48, 53 (or 228), 110, 198 and 200.</summary>
+    Public Structure FittingRecord
+        Dim MinIterations, MaxFisherSteps, MaxStepCount, HalvingLimit, MaxEmIterations As Integer
+        Dim InitialValue, ConvergenceTol, LikelihoodTol, RandomSeed, ParameterTol, Criterion As Double
+        Dim RandomState As Boolean
+    End Structure
+
+    ''' <summary>
+    ''' ModelEstimator's limits from panels 49, 200 and 198 with the scale of panel 201, and the
+    ''' likelihoods and step sizes its iterations keep.
+    ''' </summary>
+    Public Structure OptimRecord
+        Dim PrintOption, MaxIterations, ConvergenceNumber, ZeroTolerance As Double
+        Dim CurrentLikelihood, PreviousLikelihood, BestLikelihood, RelChange, StepNorm, ParamNorm As Double
+        Dim BestPool As Integer
+    End Structure
+
+    ''' <summary>ModelEstimator's iteration settings from panels 45 to 48, 53 (or 228), 120, 198 and 200.</summary>
+    Public Structure PowerRecord
+        Dim MinBeta, PValue, NumTrials, NumAsStep, NumIter, NumConv, PowerCurveType, MinSize, PowerTarget, Tolerance, Factor As Double
+        Dim TargetValues As Boolean
+    End Structure
+
+    ''' <summary>The precision each loader sets for its linear iterations.</summary>
+    Public Structure PrecisionRecord
+        Dim Prec As Double
     End Structure
 
 End Module

@@ -140,7 +140,7 @@ exit1:
 
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
-        model.Matrices.Clear()
+        model.SubjectFile.Close()
         PathHelper.Release(model.TempFile)
         Exit Sub
 

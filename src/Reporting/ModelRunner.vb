@@ -104,7 +104,7 @@ Namespace Reporting
 DoneLbl:
             AutoReportModule.RestoreOutputView(True)
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
-            state.Tracker.Finish()
+            state.SubjectFile.Close()
             PathHelper.CloseFile(state.FileNumber)
 
             Exit Sub

@@ -75,8 +75,24 @@ Partial Module ResultHolder
         Public FirstInterval As EstimateTypes.ConLimType
         Public SecondInterval As EstimateTypes.ConLimType
         Public ResultCount As Integer
-        Public Rounding As Double
-        Public Tolerance As Double
+        ''' <summary>The test statistics' number format, read as Rounding where StatisticFormat is written.</summary>
+        Public Property Rounding As String
+            Get
+                Return StatisticFormat
+            End Get
+            Set(value As String)
+                StatisticFormat = value
+            End Set
+        End Property
+        ''' <summary>The probabilities' number format, read as Tolerance where ProbabilityFormat is written.</summary>
+        Public Property Tolerance As String
+            Get
+                Return ProbabilityFormat
+            End Get
+            Set(value As String)
+                ProbabilityFormat = value
+            End Set
+        End Property
         Public ShowMethod1 As Integer
         Public ShowMethod2 As Integer
         Public ShowMethod3 As Integer

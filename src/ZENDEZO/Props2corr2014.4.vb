@@ -10,16 +10,16 @@ Partial Public NotInheritable Class Props2corr2014
     ''' </summary>
     Private Sub LoadParameters()
 
-        _detailItem.Cell11 = _options.Inputs.P11
-        _detailItem.Cell12 = _options.Inputs.P12
-        _detailItem.Cell21 = _options.Inputs.P21
-        _detailItem.Cell22 = _options.Inputs.P22
+        _detailItem.Cell11 = _options.Inputs.ObsLine1
+        _detailItem.Cell12 = _options.Inputs.ObsLine2
+        _detailItem.Cell21 = _options.Inputs.ObsLine3
+        _detailItem.Cell22 = _options.Inputs.ObsLine4
         ' The checks below test this Coefficients copy. The top-level cells hold the same four
         ' values.
-        _detailItem.Table.CellA = _options.Inputs.P11
-        _detailItem.Table.CellB = _options.Inputs.P12
-        _detailItem.Table.CellC = _options.Inputs.P21
-        _detailItem.Table.CellD = _options.Inputs.P22
+        _detailItem.Table.CellA = _options.Inputs.ObsLine1
+        _detailItem.Table.CellB = _options.Inputs.ObsLine2
+        _detailItem.Table.CellC = _options.Inputs.ObsLine3
+        _detailItem.Table.CellD = _options.Inputs.ObsLine4
         If _detailItem.Cell11 < 0 Or _detailItem.Cell12 < 0 Or _detailItem.Cell21 < 0 Or _detailItem.Cell22 < 0 Then
             _crossTab.FormError = StringTable.ReadString(1036429)
             _crossTab.ErrorFlag = 1

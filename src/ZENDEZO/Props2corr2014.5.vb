@@ -7,12 +7,12 @@ Partial Public NotInheritable Class Props2corr2014
 
         '----------------------------------------------------
         'prepare stuff
-        _options.N11 = _options.Inputs.N11
+        _options.N11 = _options.Inputs.ObsLine1
         ' The working counts are copied from Inputs, so the adjustments below never change the
         ' entered values.
-        _options.N12 = _options.Inputs.N12
-        _options.N21 = _options.Inputs.N21
-        _options.N22 = _options.Inputs.N22
+        _options.N12 = _options.Inputs.ObsLine2
+        _options.N21 = _options.Inputs.ObsLine3
+        _options.N22 = _options.Inputs.ObsLine4
 
         ' Method 1 replaces only zero cells with CalcAtLeast, and method 2 adds CalcAtLeast to
         ' every cell. Any other value keeps the counts as entered.

@@ -5,7 +5,9 @@
 ''' error, t, df and probability. The same panel runs the two-sample tests against a margin
 ''' (non-inferiority 316, BoxPlotReport; equivalence 317, BoxPlotBuilder); the paired tests
 ''' against a margin (equivalence 312, TTestPairedEq; non-inferiority 313, TTestPairedNI) and the
-''' Bland-Altman limits of agreement (307, BlandAltmanReport) read two columns of pairs.
+''' Bland-Altman limits of agreement (307, BlandAltmanReport) read two columns of pairs. The
+''' two correlated proportions (339, Props2corr2014) take a paired two-by-two table typed into
+''' the panel.
 ''' </summary>
 Public Class ProcedureTests
 
@@ -160,6 +162,37 @@ Public Class ProcedureTests
         Assert.Contains("5-3.3555273428394", report)
         Assert.Contains("1.0753325067159", report)
         Assert.Contains("-6.341129017570", report)
+    End Sub
+
+    <Fact>
+    Public Sub PairedProportionsTestTakesMcNemarsChiSquareOfTheDiscordantPairs()
+        ' A paired two-by-two table typed into the panel: 10 pairs yes/yes, 30 yes/no, 20 no/yes
+        ' and 40 no/no. The proportions are (10 + 30) / 100 = 0.4 and (10 + 20) / 100 = 0.3, so the
+        ' difference is 0.1. McNemar's chi-square on the discordant pairs is (30 - 20)^2 / (30 +
+        ' 20) = 2 on 1 df, P(chi-square > 2) = erfc(1) = 0.15729920705.
+        ProcedureRun.TypeColumns()
+        ' The slots panel 339 (ScreenBuilder2) fills and its entry reads: the four cells (1 and 2
+        ' the first column, 3 and 4 the second), 95% limits (5), alpha 0.05 (6), a zero
+        ' difference (470), a ratio of 1 (473) and the McNemar row (476).
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(520)
+        panel.PanelObjects(1).V(0) = "10"
+        panel.PanelObjects(2).V(0) = "20"
+        panel.PanelObjects(3).V(0) = "30"
+        panel.PanelObjects(4).V(0) = "40"
+        panel.PanelObjects(5).V(0) = "95"
+        panel.PanelObjects(6).V(0) = "0.05"
+        panel.PanelObjects(473).V(0) = "1"
+        panel.PanelObjects(476).V(0) = 1
+
+        Dim procId As Integer = 339
+        Dim newProc As New ZENDEZO.Props2corr2014
+        newProc.RunBreakAnalysis(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        ' The McNemar row's cells side by side: the two proportions, their difference, the
+        ' chi-square and its probability.
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("0.40.30.120.1572992070503", report)
     End Sub
 
     ''' <summary>
