@@ -423,7 +423,7 @@ Module ErrorTable
                 DOUT(211) = StringTable.ReadString(889941)
                 DOUT(212) = StringTable.ReadString(657735)
                 DOUT(213) = StringTable.ReadString(883393)
-            Case 153
+            Case 153, 540
                 ' The bound is 62, but the last slot written is 61, so DOUT(62) stays Nothing and
                 ' UBound(DOUT) is one past the last label. Several ids here also appear in the
                 ' 213-slot sets at other slots: 883250 is at 53 here and at 171 there, 883393 at

@@ -14,7 +14,7 @@ Namespace Reporting
             AutoReportModule.InitRuler(MainReport.TitleRuler)
             RegressionReport3.AllocateResultArrays(Regression)
             RegressionReport3.AllocateResultArrays(SecondRegression)
-            RowData.Totals = New Double(1) {}
+            RowData.IntervalValues = New Double(1) {}
             SectionList = New Reporting2.SectionListType(1) {}
             NoteLines = New String(5) {}
             OptionLabels = New String(4) {}

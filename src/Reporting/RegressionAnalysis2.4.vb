@@ -46,16 +46,16 @@ Partial Friend NotInheritable Class RegressionAnalysis2
         For RowPosition = 1 To Regression.NRowsUsed
             StyleMapper.AppendLineEvery(500, RowPosition, ParentPanel.RichTextBox_Notes, StringTable.ReadString(570508) & CStr(RowPosition))
 
-            Call RegressionReport3.ReadRegressionInputs(Regression.RowUsed(RowPosition), Regression.VariableCount, Regression.ValueDescriptors, ColumnCells, Regression.XVariableIndex, Regression.YVariableIndex, Regression.FVariableIndex, Regression.Wv, RowData.XValues, RowData.YValues, RowData.Frequency, RowData.Weights, MeanVector)
+            Call RegressionReport3.ReadRegressionInputs(Regression.RowUsed(RowPosition), Regression.VariableCount, Regression.ValueDescriptors, ColumnCells, Regression.XVariableIndex, Regression.YVariableIndex, Regression.FVariableIndex, Regression.Wv, RowData.IntervalScale, RowData.IntervalSpread, RowData.IntervalStdError, RowData.IntervalRatio, MeanVector)
             Call RegressionReport3.ComputeInfluenceDiagnostics(Regression, RowData)
 
-            If Not (RowData.Residual = -1.7E+308) And RowData.Frequency >= 1 And RowData.Weights > 0 Then
-                For ColumnIndex = 1 To CInt(RowData.Frequency)
+            If Not (RowData.IntervalMean = -1.7E+308) And RowData.IntervalStdError >= 1 And RowData.IntervalRatio > 0 Then
+                For ColumnIndex = 1 To CInt(RowData.IntervalStdError)
                     RowCounter += 1
-                    ResidualArray(RowCounter) = RowData.Residual
-                    XValues(RowCounter) = RowData.XValues
-                    YValues(RowCounter) = RowData.YValues
-                    Weights(RowCounter) = RowData.Weights
+                    ResidualArray(RowCounter) = RowData.IntervalMean
+                    XValues(RowCounter) = RowData.IntervalScale
+                    YValues(RowCounter) = RowData.IntervalSpread
+                    Weights(RowCounter) = RowData.IntervalRatio
                     'Sums of lagged residual products for lags 0 to MaxLag
                     For LagIndex = 0 To MaxLag
                         ' Lags that reach before the first stored residual are skipped. The lag 0
@@ -70,29 +70,29 @@ Partial Friend NotInheritable Class RegressionAnalysis2
                 If Regression.RowComplete(RowPosition) = 1 Then
                     plotIndex += 1
                     With PlotPoints(plotIndex)
-                        .Resid = RowData.Residual
-                        .RStudent = RowData.RStudent
+                        .Resid = RowData.IntervalMean
+                        .RStudent = RowData.IntervalCount
                     End With
                 End If
             End If
 
-            LeverageValue = RowData.LeverageValue
-            LeverageObject = RowData.LeverageObject
+            LeverageValue = RowData.IntervalLevel
+            LeverageObject = RowData.CenterStdError
 
             ' Leverage must stay below 1, otherwise 1 - leverage is zero or negative. Example:
             ' residual 2 with leverage 0.5 gives 4.
-            If RowData.LeverageValue > GlobalSettings.ChartScale And RowData.LeverageValue < 1 And RowData.Frequency > 0 And Not (RowData.Residual = -1.7E+308) Then
-                StudentizedResid = RowData.Residual / (1.0 - RowData.LeverageValue)
+            If RowData.IntervalLevel > GlobalSettings.ChartScale And RowData.IntervalLevel < 1 And RowData.IntervalStdError > 0 And Not (RowData.IntervalMean = -1.7E+308) Then
+                StudentizedResid = RowData.IntervalMean / (1.0 - RowData.IntervalLevel)
 
-                Regression.PressAbs += RowData.Frequency * Math.Abs(StudentizedResid)
-                Regression.ResidAbs += RowData.Frequency * Math.Abs(RowData.Residual)
-                Regression.Press += RowData.Frequency * StudentizedResid * StudentizedResid
-                WeightedSquares += RowData.Frequency * RowData.Residual * RowData.Residual
+                Regression.PressAbs += RowData.IntervalStdError * Math.Abs(StudentizedResid)
+                Regression.ResidAbs += RowData.IntervalStdError * Math.Abs(RowData.IntervalMean)
+                Regression.Press += RowData.IntervalStdError * StudentizedResid * StudentizedResid
+                WeightedSquares += RowData.IntervalStdError * RowData.IntervalMean * RowData.IntervalMean
                 'durbin watson stat
                 If PreviousResidual <> -1.7E+308 Then
-                    SquaredDiffSum += (RowData.Residual - PreviousResidual) * (RowData.Residual - PreviousResidual)
+                    SquaredDiffSum += (RowData.IntervalMean - PreviousResidual) * (RowData.IntervalMean - PreviousResidual)
                 End If
-                PreviousResidual = RowData.Residual
+                PreviousResidual = RowData.IntervalMean
             End If
         Next RowPosition
         If SumCells(0) > GlobalSettings.ChartScale Then
@@ -130,9 +130,9 @@ Partial Friend NotInheritable Class RegressionAnalysis2
 
         'caclulate R squared values
         If Regression.Press > 0 Then
-            If Regression.AX(4) > GlobalSettings.ChartScale Then
+            If Regression.AdjustedX(4) > GlobalSettings.ChartScale Then
                 ' Example: Press 20 and AX(4) 100 give 0.8.
-                Regression.PressR2 = 1.0 - (Regression.Press / Regression.AX(4))
+                Regression.PressR2 = 1.0 - (Regression.Press / Regression.AdjustedX(4))
             Else
                 Regression.PressR2 = -1.7E+308
             End If

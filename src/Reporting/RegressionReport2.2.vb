@@ -29,7 +29,7 @@ Namespace Reporting
             AutoReportModule.InitRuler(_output.TitleRuler)
             RegressionReport3.AllocateResultArrays(_regression)
             RegressionReport3.AllocateResultArrays(_linRegAlt)
-            ReDim _rowData.Sums(1), _sectionLists(1), _variableNames(5), _rowHeaders(4), _columnHeaders(4), _formatStrings(4), _footnotes(4), _captions(4), _flagLabels(4)
+            ReDim _rowData.IntervalValues(1), _sectionLists(1), _variableNames(5), _rowHeaders(4), _columnHeaders(4), _formatStrings(4), _footnotes(4), _captions(4), _flagLabels(4)
             Cursor.Current = Cursors.WaitCursor
             GlobalSettings.UpdateErrorCode = 0
             ' Any runtime error from here on shows a message and then continues at ResumeHere. It

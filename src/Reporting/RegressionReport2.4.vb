@@ -51,15 +51,15 @@ Partial Friend NotInheritable Class RegressionReport2
 		Dim grpi0 As Integer = 0
 		For _stepCount = 1 To _regression.NRowsUsed
 			StyleMapper.AppendLineEvery(500, _stepCount, _panelForm.RichTextBox_Notes, StringTable.ReadString(570508) & CStr(_stepCount))
-			RegressionReport3.ReadRegressionInputs((_regression.RowUsed(_stepCount)), _regression.VariableCount, _regression.ValueDescriptors, _colValues, _regression.XVariableIndex, _regression.YVariableIndex, _regression.FVariableIndex, _regression.Wv, _rowData.X, _rowData.Y, _rowData.Frequency, _rowData.Weight, _rowValues)
+			RegressionReport3.ReadRegressionInputs((_regression.RowUsed(_stepCount)), _regression.VariableCount, _regression.ValueDescriptors, _colValues, _regression.XVariableIndex, _regression.YVariableIndex, _regression.FVariableIndex, _regression.Wv, _rowData.IntervalScale, _rowData.IntervalSpread, _rowData.IntervalStdError, _rowData.IntervalRatio, _rowValues)
 			RegressionReport3.ComputeInfluenceDiagnostics(_regression, _rowData)
-			If _rowData.Residual <> -1.7E+308 And _rowData.Frequency >= 1 And _rowData.Weight > 0 Then
-				For _rowIndex = 1 To _rowData.Frequency
+			If _rowData.IntervalMean <> -1.7E+308 And _rowData.IntervalStdError >= 1 And _rowData.IntervalRatio > 0 Then
+				For _rowIndex = 1 To _rowData.IntervalStdError
 					_rowIndex2 = _rowIndex2 + 1
-					_residualValues(_rowIndex2) = _rowData.Residual
-					_rankedY(_rowIndex2) = _rowData.X
-					_scoresBuffer(_rowIndex2) = _rowData.Y
-					_observationWeights(_rowIndex2) = _rowData.Weight
+					_residualValues(_rowIndex2) = _rowData.IntervalMean
+					_rankedY(_rowIndex2) = _rowData.IntervalScale
+					_scoresBuffer(_rowIndex2) = _rowData.IntervalSpread
+					_observationWeights(_rowIndex2) = _rowData.IntervalRatio
 					' Adds r(i)*r(i-k) for each lag k. Pairs reaching before the first observation
 					' are skipped.
 					For _maxIterations = 0 To _binCount
@@ -74,34 +74,34 @@ Partial Friend NotInheritable Class RegressionReport2
 				If (_regression.RowComplete(_stepCount) = 1) Then
 					' Counts only complete rows, so _plotPoints stays dense.
 					grpi0 = grpi0 + 1
-					_plotPoints(grpi0).Resid = _rowData.Residual
-					_plotPoints(grpi0).RStudent = _rowData.RStudent
+					_plotPoints(grpi0).Resid = _rowData.IntervalMean
+					_plotPoints(grpi0).RStudent = _rowData.IntervalCount
 				End If
 				'* * * * * * * * * * * * * *  End standardized resids * * * * * * * * * * * *
 
 			End If
 
-			_rawData = _rowData.HatDiagonal
-			_sharedState = _rowData.Predicted
+			_rawData = _rowData.IntervalLevel
+			_sharedState = _rowData.CenterStdError
 
 			' The PRESS residual e/(1-h) needs h below 1. A leverage at or under ChartScale is
 			' skipped as well.
-			If ((_rowData.HatDiagonal > GlobalSettings.ChartScale) And (_rowData.HatDiagonal < 1) And (_rowData.Frequency > 0) And (_rowData.Residual <> -1.7E+308)) Then
-				_maxValue = _rowData.Residual / (1 - _rowData.HatDiagonal)
-				_regression.PressAbs = _regression.PressAbs + _rowData.Frequency * System.Math.Abs(_maxValue)
-				_regression.ResidAbs = _regression.ResidAbs + _rowData.Frequency * System.Math.Abs(_rowData.Residual)
-				_regression.Press = _regression.Press + _rowData.Frequency * _maxValue * _maxValue
+			If ((_rowData.IntervalLevel > GlobalSettings.ChartScale) And (_rowData.IntervalLevel < 1) And (_rowData.IntervalStdError > 0) And (_rowData.IntervalMean <> -1.7E+308)) Then
+				_maxValue = _rowData.IntervalMean / (1 - _rowData.IntervalLevel)
+				_regression.PressAbs = _regression.PressAbs + _rowData.IntervalStdError * System.Math.Abs(_maxValue)
+				_regression.ResidAbs = _regression.ResidAbs + _rowData.IntervalStdError * System.Math.Abs(_rowData.IntervalMean)
+				_regression.Press = _regression.Press + _rowData.IntervalStdError * _maxValue * _maxValue
 				' Frequency-weighted sum of squared residuals, used as the Durbin-Watson
 				' denominator.
-				_yMin = _yMin + _rowData.Frequency * _rowData.Residual * _rowData.Residual
+				_yMin = _yMin + _rowData.IntervalStdError * _rowData.IntervalMean * _rowData.IntervalMean
 
 				If (_rSquared <> -1.7E+308) Then
 					' Squared difference between successive qualifying residuals, without
 					' frequency weighting.
-					_scaledValue = _scaledValue + (_rowData.Residual - _rSquared) * (_rowData.Residual - _rSquared)
+					_scaledValue = _scaledValue + (_rowData.IntervalMean - _rSquared) * (_rowData.IntervalMean - _rSquared)
 				End If
 
-				_rSquared = _rowData.Residual
+				_rSquared = _rowData.IntervalMean
 			End If
 
 			If (GlobalSettings.CurrentProcDataStorage.Active) Then
@@ -113,48 +113,48 @@ Partial Friend NotInheritable Class RegressionReport2
 							Case 24
 								' Loess values are stored after this loop
 							Case 1
-								ProcDataHelpers.StoreDouble(_rowData.Predicted, _regression.RowUsed(_stepCount), _rowIndex, 0)
+								ProcDataHelpers.StoreDouble(_rowData.CenterStdError, _regression.RowUsed(_stepCount), _rowIndex, 0)
 							Case 2
-								ProcDataHelpers.StoreDouble(_rowData.MeanInterval.StdError, _regression.RowUsed(_stepCount), _rowIndex, 0)
+								ProcDataHelpers.StoreDouble(_rowData.CenterUpperLimitType.StdError, _regression.RowUsed(_stepCount), _rowIndex, 0)
 							Case 3
-								ProcDataHelpers.StoreDouble(_rowData.MeanInterval.Lower, _regression.RowUsed(_stepCount), _rowIndex, 0)
+								ProcDataHelpers.StoreDouble(_rowData.CenterUpperLimitType.Lower, _regression.RowUsed(_stepCount), _rowIndex, 0)
 							Case 4
-								ProcDataHelpers.StoreDouble(_rowData.MeanInterval.Upper, _regression.RowUsed(_stepCount), _rowIndex, 0)
+								ProcDataHelpers.StoreDouble(_rowData.CenterUpperLimitType.Upper, _regression.RowUsed(_stepCount), _rowIndex, 0)
 							Case 5
-								ProcDataHelpers.StoreDouble(_rowData.PredictionInterval.StdError, _regression.RowUsed(_stepCount), _rowIndex, 0)
+								ProcDataHelpers.StoreDouble(_rowData.CenterLowerLimitType.StdError, _regression.RowUsed(_stepCount), _rowIndex, 0)
 							Case 6
-								ProcDataHelpers.StoreDouble(_rowData.PredictionInterval.Lower, _regression.RowUsed(_stepCount), _rowIndex, 0)
+								ProcDataHelpers.StoreDouble(_rowData.CenterLowerLimitType.Lower, _regression.RowUsed(_stepCount), _rowIndex, 0)
 							Case 7
-								ProcDataHelpers.StoreDouble(_rowData.PredictionInterval.Upper, _regression.RowUsed(_stepCount), _rowIndex, 0)
+								ProcDataHelpers.StoreDouble(_rowData.CenterLowerLimitType.Upper, _regression.RowUsed(_stepCount), _rowIndex, 0)
 							Case 8
-								ProcDataHelpers.StoreDouble(_rowData.StdResidual, _regression.RowUsed(_stepCount), _rowIndex, 0)
+								ProcDataHelpers.StoreDouble(_rowData.IntervalEstimate, _regression.RowUsed(_stepCount), _rowIndex, 0)
 							Case 9
-								ProcDataHelpers.StoreDouble(_rowData.ConfidenceBand.Lower, _regression.RowUsed(_stepCount), _rowIndex, 0)
+								ProcDataHelpers.StoreDouble(_rowData.CenterLimitType.Lower, _regression.RowUsed(_stepCount), _rowIndex, 0)
 							Case 10
-								ProcDataHelpers.StoreDouble(_rowData.ConfidenceBand.Upper, _regression.RowUsed(_stepCount), _rowIndex, 0)
+								ProcDataHelpers.StoreDouble(_rowData.CenterLimitType.Upper, _regression.RowUsed(_stepCount), _rowIndex, 0)
 							Case 11
 								ProcDataHelpers.StoreDouble(_rowData.PredictionBand.Lower, _regression.RowUsed(_stepCount), _rowIndex, 0)
 							Case 12
 								ProcDataHelpers.StoreDouble(_rowData.PredictionBand.Upper, _regression.RowUsed(_stepCount), _rowIndex, 0)
 							Case 13
-								ProcDataHelpers.StoreDouble(_rowData.Residual, _regression.RowUsed(_stepCount), _rowIndex, 0)
+								ProcDataHelpers.StoreDouble(_rowData.IntervalMean, _regression.RowUsed(_stepCount), _rowIndex, 0)
 							Case 14
-								ProcDataHelpers.StoreDouble(_rowData.RStudent, _regression.RowUsed(_stepCount), _rowIndex, 0)
+								ProcDataHelpers.StoreDouble(_rowData.IntervalCount, _regression.RowUsed(_stepCount), _rowIndex, 0)
 							Case 15
-								ProcDataHelpers.StoreDouble(_rowData.HatDiagonal, _regression.RowUsed(_stepCount), _rowIndex, 0)
+								ProcDataHelpers.StoreDouble(_rowData.IntervalLevel, _regression.RowUsed(_stepCount), _rowIndex, 0)
 							Case 16
-								ProcDataHelpers.StoreDouble(_rowData.CooksD, _regression.RowUsed(_stepCount), _rowIndex, 0)
+								ProcDataHelpers.StoreDouble(_rowData.LowerBound, _regression.RowUsed(_stepCount), _rowIndex, 0)
 							Case 17
-								ProcDataHelpers.StoreDouble(_rowData.Dffits, _regression.RowUsed(_stepCount), _rowIndex, 0)
+								ProcDataHelpers.StoreDouble(_rowData.CenterValue, _regression.RowUsed(_stepCount), _rowIndex, 0)
 							Case 18
 								If (_regression.NoIntercept = 0) Then
-									ProcDataHelpers.StoreDouble(_rowData.DfBetas(0), _regression.RowUsed(_stepCount), _rowIndex, 0)
-									ProcDataHelpers.StoreDouble(_rowData.DfBetas(1), _regression.RowUsed(_stepCount), _rowIndex, 1)
+									ProcDataHelpers.StoreDouble(_rowData.IntervalValues(0), _regression.RowUsed(_stepCount), _rowIndex, 0)
+									ProcDataHelpers.StoreDouble(_rowData.IntervalValues(1), _regression.RowUsed(_stepCount), _rowIndex, 1)
 								Else
-									ProcDataHelpers.StoreDouble(_rowData.DfBetas(1), _regression.RowUsed(_stepCount), _rowIndex, 0)
+									ProcDataHelpers.StoreDouble(_rowData.IntervalValues(1), _regression.RowUsed(_stepCount), _rowIndex, 0)
 								End If
 							Case 19
-								ProcDataHelpers.StoreDouble(_rowData.CovRatio, _regression.RowUsed(_stepCount), _rowIndex, 0)
+								ProcDataHelpers.StoreDouble(_rowData.UpperBound, _regression.RowUsed(_stepCount), _rowIndex, 0)
 							Case 20
 								ProcDataHelpers.StoreDouble(_rowData.PressResidual, _regression.RowUsed(_stepCount), _rowIndex, 0)
 							Case 21
@@ -182,11 +182,11 @@ Partial Friend NotInheritable Class RegressionReport2
 
 			For _stepCount = 1 To _regression.NRowsUsed
 				StyleMapper.AppendLineEvery(500, _stepCount, _panelForm.RichTextBox_Notes, StringTable.ReadString(570508) & CStr(_stepCount))
-				RegressionReport3.ReadRegressionInputs((_regression.RowUsed(_stepCount)), _regression.VariableCount, _regression.ValueDescriptors, _colValues, _regression.XVariableIndex, _regression.YVariableIndex, _regression.FVariableIndex, _regression.Wv, _rowData.X, _rowData.Y, _rowData.Frequency, _rowData.Weight, _rowValues)
+				RegressionReport3.ReadRegressionInputs((_regression.RowUsed(_stepCount)), _regression.VariableCount, _regression.ValueDescriptors, _colValues, _regression.XVariableIndex, _regression.YVariableIndex, _regression.FVariableIndex, _regression.Wv, _rowData.IntervalScale, _rowData.IntervalSpread, _rowData.IntervalStdError, _rowData.IntervalRatio, _rowValues)
 
 				' Rows with a missing X get no Loess value.
-				If (_rowData.X <> -1.7E+308) Then
-					_regression.Loess.X = _rowData.X
+				If (_rowData.IntervalScale <> -1.7E+308) Then
+					_regression.Loess.X = _rowData.IntervalScale
 					ProcDataHelpers.StoreDouble(CurveFitting.ComputeLoessValue(_regression.Loess, _rankedY, _scoresBuffer), _regression.RowUsed(_stepCount), 24, 0)
 				End If
 
@@ -226,10 +226,10 @@ Partial Friend NotInheritable Class RegressionReport2
 		End If
 
 		If (_regression.Press > 0) Then
-			If (_regression.AX(4) > GlobalSettings.ChartScale) Then
+			If (_regression.AdjustedX(4) > GlobalSettings.ChartScale) Then
 				' For example, PRESS 30 with AX(4) 120 gives 0.75. A non-positive PRESS or a tiny
 				' AX(4) yields the missing marker.
-				_regression.PressR2 = 1 - _regression.Press / _regression.AX(4)
+				_regression.PressR2 = 1 - _regression.Press / _regression.AdjustedX(4)
 			Else
 				_regression.PressR2 = -1.7E+308
 			End If

@@ -185,12 +185,12 @@ Partial Friend NotInheritable Class RegressionReport2
 						' -1.7e308. Because of that, the filter in cases 13 and 14 (YValue equals
 						' the marker) is always true and every grid point is listed.
 						Case 13, 14
-							_rowData.XValue = _regression.XVals(_stepCount)
-							_rowData.YValue = -1.7e308   'Tmp code
+							_rowData.IntervalScale = _regression.XVals(_stepCount)
+							_rowData.IntervalSpread = -1.7e308   'Tmp code
 							RegressionReport3.ComputeInfluenceDiagnostics(_regression, _rowData)
 
 						Case 15
-							_rowData.XValue = _regression.XVals(_stepCount)
+							_rowData.IntervalScale = _regression.XVals(_stepCount)
 
 						Case Else
 							' itemIndex is reused from here on as the data row number. Its section
@@ -199,7 +199,7 @@ Partial Friend NotInheritable Class RegressionReport2
 
 							' Loads X, Y, frequency and weight for this data row into _rowData.
 							' ComputeInfluenceDiagnostics then needs them.
-							RegressionReport3.ReadRegressionInputs(itemIndex, _regression.VariableCount, _regression.ValueDescriptors, _colValues, _regression.XVariableIndex, _regression.YVariableIndex, _regression.FVariableIndex, _regression.Wv, _rowData.XValue, _rowData.YValue, _rowData.Frequency, _rowData.Weight, _rowValues)
+							RegressionReport3.ReadRegressionInputs(itemIndex, _regression.VariableCount, _regression.ValueDescriptors, _colValues, _regression.XVariableIndex, _regression.YVariableIndex, _regression.FVariableIndex, _regression.Wv, _rowData.IntervalScale, _rowData.IntervalSpread, _rowData.IntervalStdError, _rowData.IntervalRatio, _rowValues)
 							RegressionReport3.ComputeInfluenceDiagnostics(_regression, _rowData)
 
 					End Select
@@ -211,7 +211,7 @@ Partial Friend NotInheritable Class RegressionReport2
 						Case 1
 							' Unless AllRows = 1, only rows whose Y equals the marker value are
 							' listed.
-							If _regression.AllRows = 1 Or _rowData.YValue = -1.7e+308 Then
+							If _regression.AllRows = 1 Or _rowData.IntervalSpread = -1.7e+308 Then
 
 							' The column header block is printed once, just before the first row
 							' that passes the filter. _bootstrapCount is reset before the loop, so
@@ -221,81 +221,81 @@ Partial Friend NotInheritable Class RegressionReport2
 
 							_dfValues(1) = _regression.RowUsed(_stepCount)
 
-							_dfValues(2) = ListSamples.FormatNumberValue(_rowData.XValue, _regression.FormatX)
-							_dfValues(3) = ListSamples.FormatNumberValue(_rowData.YValue, _regression.FormatY)
-							_dfValues(4) = ListSamples.FormatNumberValue(_rowData.Predicted, _regression.FormatY)
-							_dfValues(5) = ListSamples.FormatNumberValue(CDbl(_rowData.MeanLimits.StdError), _regression.FormatStandardError)
-							_dfValues(6) = ListSamples.FormatNumberValue(CDbl(_rowData.MeanLimits.Lower), _regression.FormatY)
-							_dfValues(7) = ListSamples.FormatNumberValue(CDbl(_rowData.MeanLimits.Upper), _regression.FormatY)
+							_dfValues(2) = ListSamples.FormatNumberValue(_rowData.IntervalScale, _regression.FormatX)
+							_dfValues(3) = ListSamples.FormatNumberValue(_rowData.IntervalSpread, _regression.FormatY)
+							_dfValues(4) = ListSamples.FormatNumberValue(_rowData.CenterStdError, _regression.FormatY)
+							_dfValues(5) = ListSamples.FormatNumberValue(CDbl(_rowData.CenterUpperLimitType.StdError), _regression.FormatStandardError)
+							_dfValues(6) = ListSamples.FormatNumberValue(CDbl(_rowData.CenterUpperLimitType.Lower), _regression.FormatY)
+							_dfValues(7) = ListSamples.FormatNumberValue(CDbl(_rowData.CenterUpperLimitType.Upper), _regression.FormatY)
 							AutoReportModule.AppendValues(_dfValues(1), _regression.DoubleFlag, _dfValues(2), _regression.DoubleFlag, _dfValues(3), _regression.DoubleFlag, _dfValues(4), _regression.DoubleFlag, _dfValues(5), _regression.DoubleFlag, _dfValues(6), _regression.DoubleFlag, _dfValues(7), _regression.DoubleFlag, _output, "", 0)
 							End If
 
 						Case 2
-							If _regression.AllRows = 1 Or _rowData.YValue = -1.7e+308 Then
+							If _regression.AllRows = 1 Or _rowData.IntervalSpread = -1.7e+308 Then
 
 							If _bootstrapCount = 0 Then blockNumber = 1: RegressionReport3.PrintRecordBlock(blockNumber, _activeSectionKind, _regression, _rulers, _output, _factorNames)
 							_bootstrapCount = _bootstrapCount + 1
 
 							_dfValues(1) = _regression.RowUsed(_stepCount)
 
-							_dfValues(2) = ListSamples.FormatNumberValue(_rowData.XValue, _regression.FormatX)
-							_dfValues(3) = ListSamples.FormatNumberValue(_rowData.YValue, _regression.FormatY)
-							_dfValues(4) = ListSamples.FormatNumberValue(_rowData.Predicted, _regression.FormatY)
-							_dfValues(5) = ListSamples.FormatNumberValue(CDbl(_rowData.PredictionLimits.StdError), _regression.FormatStandardError)
-							_dfValues(6) = ListSamples.FormatNumberValue(CDbl(_rowData.PredictionLimits.Lower), _regression.FormatY)
-							_dfValues(7) = ListSamples.FormatNumberValue(CDbl(_rowData.PredictionLimits.Upper), _regression.FormatY)
+							_dfValues(2) = ListSamples.FormatNumberValue(_rowData.IntervalScale, _regression.FormatX)
+							_dfValues(3) = ListSamples.FormatNumberValue(_rowData.IntervalSpread, _regression.FormatY)
+							_dfValues(4) = ListSamples.FormatNumberValue(_rowData.CenterStdError, _regression.FormatY)
+							_dfValues(5) = ListSamples.FormatNumberValue(CDbl(_rowData.CenterLowerLimitType.StdError), _regression.FormatStandardError)
+							_dfValues(6) = ListSamples.FormatNumberValue(CDbl(_rowData.CenterLowerLimitType.Lower), _regression.FormatY)
+							_dfValues(7) = ListSamples.FormatNumberValue(CDbl(_rowData.CenterLowerLimitType.Upper), _regression.FormatY)
 							AutoReportModule.AppendValues(_dfValues(1), _regression.DoubleFlag, _dfValues(2), _regression.DoubleFlag, _dfValues(3), _regression.DoubleFlag, _dfValues(4), _regression.DoubleFlag, _dfValues(5), _regression.DoubleFlag, _dfValues(6), _regression.DoubleFlag, _dfValues(7), _regression.DoubleFlag, _output, "", 0)
 							End If
 
 						Case 3
-							If _regression.AllRows = 1 Or _rowData.YValue = -1.7e+308 Then
+							If _regression.AllRows = 1 Or _rowData.IntervalSpread = -1.7e+308 Then
 
 							If _bootstrapCount = 0 Then blockNumber = 1: RegressionReport3.PrintRecordBlock(blockNumber, _activeSectionKind, _regression, _rulers, _output, _factorNames)
 							_bootstrapCount = _bootstrapCount + 1
 
 							_dfValues(1) = _regression.RowUsed(_stepCount)
 
-							_dfValues(2) = ListSamples.FormatNumberValue(_rowData.XValue, _regression.FormatX)
-							_dfValues(3) = ListSamples.FormatNumberValue(_rowData.YValue, _regression.FormatY)
-							_dfValues(4) = ListSamples.FormatNumberValue(_rowData.Predicted, _regression.FormatY)
-							_dfValues(5) = ListSamples.FormatNumberValue(_rowData.Residual, _regression.FmtRes)
-							_dfValues(6) = ListSamples.FormatNumberValue(_rowData.StdResidual, _regression.FormatStandardDeviation)
+							_dfValues(2) = ListSamples.FormatNumberValue(_rowData.IntervalScale, _regression.FormatX)
+							_dfValues(3) = ListSamples.FormatNumberValue(_rowData.IntervalSpread, _regression.FormatY)
+							_dfValues(4) = ListSamples.FormatNumberValue(_rowData.CenterStdError, _regression.FormatY)
+							_dfValues(5) = ListSamples.FormatNumberValue(_rowData.IntervalMean, _regression.FmtRes)
+							_dfValues(6) = ListSamples.FormatNumberValue(_rowData.IntervalEstimate, _regression.FormatStandardDeviation)
 							' The percent error |Residual / Y| * 100 is written only when |Y|
 							' exceeds ChartScale and neither value is the marker. For example, a
 							' residual of 2 on a Y of 40 gives 5. When ChartScale is not negative,
 							' this also keeps Y away from zero.
-							If Abs(_rowData.YValue) > GlobalSettings.ChartScale And _rowData.YValue <> -1.7e+308 And _rowData.Residual <> -1.7e+308 Then _dfValues(7) = ListSamples.FormatNumberValue(Abs(_rowData.Residual / _rowData.YValue) * 100, _regression.FormatProbability)
+							If Abs(_rowData.IntervalSpread) > GlobalSettings.ChartScale And _rowData.IntervalSpread <> -1.7e+308 And _rowData.IntervalMean <> -1.7e+308 Then _dfValues(7) = ListSamples.FormatNumberValue(Abs(_rowData.IntervalMean / _rowData.IntervalSpread) * 100, _regression.FormatProbability)
 							AutoReportModule.AppendValues(_dfValues(1), _regression.DoubleFlag, _dfValues(2), _regression.DoubleFlag, _dfValues(3), _regression.DoubleFlag, _dfValues(4), _regression.DoubleFlag, _dfValues(5), _regression.DoubleFlag, _dfValues(6), _regression.DoubleFlag, _dfValues(7), _regression.DoubleFlag, _output, "", 0)
 							End If
 
 						Case 4
 							'	all rows required since they're in Spreadsheet where they are groupped by distribution.
-							If _regression.AllRows = 1 Or Abs(_rowData.RStudent) > 2 And _rowData.RStudent <> -1.7e+308 Then
+							If _regression.AllRows = 1 Or Abs(_rowData.IntervalCount) > 2 And _rowData.IntervalCount <> -1.7e+308 Then
 
 							If _bootstrapCount = 0 Then blockNumber = 1: RegressionReport3.PrintRecordBlock(blockNumber, _activeSectionKind, _regression, _rulers, _output, _factorNames)
 							_bootstrapCount = _bootstrapCount + 1
 
 							_dfValues(1) = _regression.RowUsed(_stepCount)
 
-							_dfValues(2) = ListSamples.FormatNumberValue(_rowData.XValue, _regression.FormatX)
-							_dfValues(3) = ListSamples.FormatNumberValue(_rowData.Residual, _regression.FmtRes)
-							_dfValues(4) = ListSamples.FormatNumberValue(_rowData.RStudent, _regression.FormatStandardDeviation)
+							_dfValues(2) = ListSamples.FormatNumberValue(_rowData.IntervalScale, _regression.FormatX)
+							_dfValues(3) = ListSamples.FormatNumberValue(_rowData.IntervalMean, _regression.FmtRes)
+							_dfValues(4) = ListSamples.FormatNumberValue(_rowData.IntervalCount, _regression.FormatStandardDeviation)
 							' A flagged value keeps its number and gets the table string prefixed
 							' to it. The marker value is never flagged.
-							If Abs(_rowData.RStudent) > 2 And Not (_rowData.RStudent = -1.7e+308) Then _dfValues(4) = StringTable.ReadString(975553) & (_dfValues(4))
+							If Abs(_rowData.IntervalCount) > 2 And Not (_rowData.IntervalCount = -1.7e+308) Then _dfValues(4) = StringTable.ReadString(975553) & (_dfValues(4))
 
-							_dfValues(5) = ListSamples.FormatNumberValue(_rowData.HatDiagonal, _regression.FormatStandardDeviation)
+							_dfValues(5) = ListSamples.FormatNumberValue(_rowData.IntervalLevel, _regression.FormatStandardDeviation)
 							'	Flag if outside usual 100(1-alpha)% limits. with N>1
 							If _regression.SampleCount > 1 Then
 								' The leverage cutoff is 4 / N, so N = 40 gives 0.1. The N > 1
 								' check keeps the division away from N = 0 and from a cutoff of 4
 								' or more.
-								If Abs(_rowData.HatDiagonal) > (4 / _regression.SampleCount) And _rowData.HatDiagonal > -1.7e+308 Then _dfValues(4) = StringTable.ReadString(975553) & (_dfValues(4))
+								If Abs(_rowData.IntervalLevel) > (4 / _regression.SampleCount) And _rowData.IntervalLevel > -1.7e+308 Then _dfValues(4) = StringTable.ReadString(975553) & (_dfValues(4))
 							End If
-							_dfValues(6) = ListSamples.FormatNumberValue(_rowData.CooksD, _regression.FormatStandardDeviation)
+							_dfValues(6) = ListSamples.FormatNumberValue(_rowData.LowerBound, _regression.FormatStandardDeviation)
 							' Cook's D is flagged here only above 1, not at 0.5 as in cases 5, 7
 							' and 8.
-							If Abs(_rowData.CooksD) > 1 And Not (_rowData.CooksD = -1.7e+308) Then _dfValues(6) = StringTable.ReadString(975553) & (_dfValues(6))
+							If Abs(_rowData.LowerBound) > 1 And Not (_rowData.LowerBound = -1.7e+308) Then _dfValues(6) = StringTable.ReadString(975553) & (_dfValues(6))
 							_dfValues(7) = ListSamples.FormatNumberValue(_rowData.ResidualStdError, _regression.FormatStandardError)
 							AutoReportModule.AppendValues(_dfValues(1), _regression.DoubleFlag, _dfValues(2), _regression.DoubleFlag, _dfValues(3), _regression.DoubleFlag, _dfValues(4), _regression.DoubleFlag, _dfValues(5), _regression.DoubleFlag, _dfValues(6), _regression.DoubleFlag, _dfValues(7), _regression.DoubleFlag, _output, "", 0)
 							End If
@@ -303,72 +303,72 @@ Partial Friend NotInheritable Class RegressionReport2
 						Case 5
 							' Unless AllRows = 1, only rows with |RStudent| above 2 are listed.
 							' These are the same rows that get the prefix below.
-							If _regression.AllRows = 1 Or Abs(_rowData.RStudent) > 2 And _rowData.RStudent <> -1.7e+308 Then
+							If _regression.AllRows = 1 Or Abs(_rowData.IntervalCount) > 2 And _rowData.IntervalCount <> -1.7e+308 Then
 
 							If _bootstrapCount = 0 Then blockNumber = 1: RegressionReport3.PrintRecordBlock(blockNumber, _activeSectionKind, _regression, _rulers, _output, _factorNames)
 							_bootstrapCount = _bootstrapCount + 1
 
 							_dfValues(1) = _regression.RowUsed(_stepCount)
-							_dfValues(2) = ListSamples.FormatNumberValue(_rowData.RStudent, _regression.FormatStandardDeviation)
-							_dfValues(3) = ListSamples.FormatNumberValue(_rowData.Dffits, _regression.FormatStandardDeviation)
-							_dfValues(4) = ListSamples.FormatNumberValue(_rowData.CooksD, _regression.FormatStandardDeviation)
-							_dfValues(5) = ListSamples.FormatNumberValue(_rowData.CovRatio, _regression.FormatStandardDeviation)
-							If _rowData.RStudent <> -1.7e+308 Then 		' Note PR 4th line 20 Sept 02
-								If Abs(_rowData.RStudent) > 2 Then _dfValues(2) = StringTable.ReadString(975553) & (_dfValues(2))
+							_dfValues(2) = ListSamples.FormatNumberValue(_rowData.IntervalCount, _regression.FormatStandardDeviation)
+							_dfValues(3) = ListSamples.FormatNumberValue(_rowData.CenterValue, _regression.FormatStandardDeviation)
+							_dfValues(4) = ListSamples.FormatNumberValue(_rowData.LowerBound, _regression.FormatStandardDeviation)
+							_dfValues(5) = ListSamples.FormatNumberValue(_rowData.UpperBound, _regression.FormatStandardDeviation)
+							If _rowData.IntervalCount <> -1.7e+308 Then 		' Note PR 4th line 20 Sept 02
+								If Abs(_rowData.IntervalCount) > 2 Then _dfValues(2) = StringTable.ReadString(975553) & (_dfValues(2))
 							End If
-							If _rowData.Dffits <> -1.7e+308 Then
+							If _rowData.CenterValue <> -1.7e+308 Then
 								' Below 30 rows, DFFITS uses a fixed cutoff of 1. From 30 rows up
 								' it uses 2 * Sqrt(1 / N), so N = 100 gives 0.2 and N = 30 gives
 								' about 0.365.
 								If _regression.SampleCount < 30 Then 		'v3.2.2
-									If Abs(_rowData.Dffits) > 1 Then _dfValues(3) = StringTable.ReadString(975553) & (_dfValues(3))
+									If Abs(_rowData.CenterValue) > 1 Then _dfValues(3) = StringTable.ReadString(975553) & (_dfValues(3))
 								Else
 									' Uses the same size-adjusted cutoff as DFBETAS.
-									If Abs(_rowData.Dffits) > 2 * Sqrt(1 / _regression.SampleCount) Then _dfValues(3) = StringTable.ReadString(975553) & (_dfValues(3))
+									If Abs(_rowData.CenterValue) > 2 * Sqrt(1 / _regression.SampleCount) Then _dfValues(3) = StringTable.ReadString(975553) & (_dfValues(3))
 								End If
 							End If
 
-							If _rowData.CooksD <> -1.7e+308 Then
-								If Abs(_rowData.CooksD) > 0.5 Then _dfValues(4) = StringTable.ReadString(975553) & (_dfValues(4))
+							If _rowData.LowerBound <> -1.7e+308 Then
+								If Abs(_rowData.LowerBound) > 0.5 Then _dfValues(4) = StringTable.ReadString(975553) & (_dfValues(4))
 								' A Cook's D above 1 also passes the 0.5 test, so it carries both
 								' prefixes, with this one outermost.
-								If Abs(_rowData.CooksD) > 1 Then _dfValues(4) = StringTable.ReadString(195739) & (_dfValues(4))
+								If Abs(_rowData.LowerBound) > 1 Then _dfValues(4) = StringTable.ReadString(195739) & (_dfValues(4))
 							End If
-							If _rowData.CovRatio <> -1.7e+308 Then
+							If _rowData.UpperBound <> -1.7e+308 Then
 								' The COVRATIO cutoff is 1 + (3 / N) * (2 - NoInt). With an
 								' intercept (NoInt = 0) it is 1 + 6 / N, so N = 20 gives 1.3.
 								' Without an intercept it is 1 + 3 / N.
-								If Abs(_rowData.CovRatio) > 1 + (3 / _regression.SampleCount) * (1 + (1 - _regression.NoIntercept)) Then _dfValues(5) = StringTable.ReadString(975553) & (_dfValues(5))
+								If Abs(_rowData.UpperBound) > 1 + (3 / _regression.SampleCount) * (1 + (1 - _regression.NoIntercept)) Then _dfValues(5) = StringTable.ReadString(975553) & (_dfValues(5))
 							End If
 
 							' With NoInt = 0, DFBetas(0) and DFBetas(1) fill columns 6 and 7.
 							' Otherwise only DFBetas(1) is shown, in column 6, and column 7 stays
 							' empty.
 							If _regression.NoIntercept = 0 Then
-								_dfValues(6) = ListSamples.FormatNumberValue(_rowData.DFBetas(0), _regression.FormatStandardDeviation)
-								_dfValues(7) = ListSamples.FormatNumberValue(_rowData.DFBetas(1), _regression.FormatStandardDeviation)
-								If _rowData.DFBetas(0) <> -1.7e+308 Then
+								_dfValues(6) = ListSamples.FormatNumberValue(_rowData.IntervalValues(0), _regression.FormatStandardDeviation)
+								_dfValues(7) = ListSamples.FormatNumberValue(_rowData.IntervalValues(1), _regression.FormatStandardDeviation)
+								If _rowData.IntervalValues(0) <> -1.7e+308 Then
 									If _regression.SampleCount < 30 Then 		'v3.2.2
-										If Abs(_rowData.DFBetas(0)) > 1 Then _dfValues(6) = StringTable.ReadString(975553) & (_dfValues(6))
+										If Abs(_rowData.IntervalValues(0)) > 1 Then _dfValues(6) = StringTable.ReadString(975553) & (_dfValues(6))
 									Else
-										If Abs(_rowData.DFBetas(0)) > 2 * Sqrt(1 / _regression.SampleCount) Then _dfValues(6) = StringTable.ReadString(975553) & (_dfValues(6))
+										If Abs(_rowData.IntervalValues(0)) > 2 * Sqrt(1 / _regression.SampleCount) Then _dfValues(6) = StringTable.ReadString(975553) & (_dfValues(6))
 									End If
 								End If
-								If _rowData.DFBetas(1) <> -1.7e+308 Then
+								If _rowData.IntervalValues(1) <> -1.7e+308 Then
 									If _regression.SampleCount < 30 Then 		'v3.2.2
-										If Abs(_rowData.DFBetas(1)) > 1 Then _dfValues(7) = StringTable.ReadString(975553) & (_dfValues(7))
+										If Abs(_rowData.IntervalValues(1)) > 1 Then _dfValues(7) = StringTable.ReadString(975553) & (_dfValues(7))
 									Else
-										If Abs(_rowData.DFBetas(1)) > 2 * Sqrt(1 / _regression.SampleCount) Then _dfValues(7) = StringTable.ReadString(975553) & (_dfValues(7))
+										If Abs(_rowData.IntervalValues(1)) > 2 * Sqrt(1 / _regression.SampleCount) Then _dfValues(7) = StringTable.ReadString(975553) & (_dfValues(7))
 									End If
 								End If
 
 							Else
-								_dfValues(6) = ListSamples.FormatNumberValue(_rowData.DFBetas(1), _regression.FormatStandardDeviation)
-								If _rowData.DFBetas(1) <> -1.7e+308 Then
+								_dfValues(6) = ListSamples.FormatNumberValue(_rowData.IntervalValues(1), _regression.FormatStandardDeviation)
+								If _rowData.IntervalValues(1) <> -1.7e+308 Then
 									If _regression.SampleCount < 30 Then 		'v3.2.2
-										If Abs(_rowData.DFBetas(1)) > 1 Then _dfValues(6) = StringTable.ReadString(975553) & (_dfValues(6))
+										If Abs(_rowData.IntervalValues(1)) > 1 Then _dfValues(6) = StringTable.ReadString(975553) & (_dfValues(6))
 									Else
-										If Abs(_rowData.DFBetas(1)) > 2 * Sqrt(1 / _regression.SampleCount) Then _dfValues(6) = StringTable.ReadString(975553) & (_dfValues(6))
+										If Abs(_rowData.IntervalValues(1)) > 2 * Sqrt(1 / _regression.SampleCount) Then _dfValues(6) = StringTable.ReadString(975553) & (_dfValues(6))
 									End If
 								End If
 							End If
@@ -376,218 +376,218 @@ Partial Friend NotInheritable Class RegressionReport2
 							End If
 
 						Case 6
-							If _regression.AllRows = 1 Or Abs(_rowData.RStudent) > 2 And _rowData.RStudent <> -1.7e+308 Then
+							If _regression.AllRows = 1 Or Abs(_rowData.IntervalCount) > 2 And _rowData.IntervalCount <> -1.7e+308 Then
 
 							If _bootstrapCount = 0 Then blockNumber = 1: RegressionReport3.PrintRecordBlock(blockNumber, _activeSectionKind, _regression, _rulers, _output, _factorNames)
 							_bootstrapCount = _bootstrapCount + 1
 
 							_dfValues(1) = _regression.RowUsed(_stepCount)
-							_dfValues(2) = ListSamples.FormatNumberValue(_rowData.XValue, _regression.FormatX)
-							_dfValues(3) = ListSamples.FormatNumberValue(_rowData.Residual, _regression.FmtRes)
+							_dfValues(2) = ListSamples.FormatNumberValue(_rowData.IntervalScale, _regression.FormatX)
+							_dfValues(3) = ListSamples.FormatNumberValue(_rowData.IntervalMean, _regression.FmtRes)
 
 				'		Need to max the absolute value.
-							Ordi = Abs(_rowData.Residual)
+							Ordi = Abs(_rowData.IntervalMean)
 							' The absolute value is used so that negative and positive values of
 							' the same size draw bars of equal length. Each bar is 15 wide and
 							' scaled against the section maximum.
 							_dfValues(4) = ListSamples.BuildBarGauge(Ordi, _regression.MaxResid, 15)
 
-							_dfValues(5) = ListSamples.FormatNumberValue(_rowData.StdResidual, _regression.FormatStandardDeviation)
-							Ordi = Abs(_rowData.StdResidual)
+							_dfValues(5) = ListSamples.FormatNumberValue(_rowData.IntervalEstimate, _regression.FormatStandardDeviation)
+							Ordi = Abs(_rowData.IntervalEstimate)
 							_dfValues(6) = ListSamples.BuildBarGauge(Ordi, _regression.MaxStdResid, 15)
 
-							_dfValues(7) = ListSamples.FormatNumberValue(_rowData.RStudent, _regression.FormatStandardDeviation)
-							Ordi = Abs(_rowData.RStudent)
+							_dfValues(7) = ListSamples.FormatNumberValue(_rowData.IntervalCount, _regression.FormatStandardDeviation)
+							Ordi = Abs(_rowData.IntervalCount)
 							_dfValues(8) = ListSamples.BuildBarGauge(Ordi, _regression.MaxRstudent, 15)
-							If _rowData.RStudent <> -1.7e+308 Then
-								If Abs(_rowData.RStudent) > 2 Then _dfValues(7) = StringTable.ReadString(975553) & (_dfValues(7))
+							If _rowData.IntervalCount <> -1.7e+308 Then
+								If Abs(_rowData.IntervalCount) > 2 Then _dfValues(7) = StringTable.ReadString(975553) & (_dfValues(7))
 							End If
 							AutoReportModule.AppendValues(_dfValues(1), _regression.DoubleFlag, _dfValues(2), 0, _dfValues(3), 0, _dfValues(4), _regression.DoubleFlag, _dfValues(5), _regression.DoubleFlag, _dfValues(6), _regression.DoubleFlag, _dfValues(7), _regression.DoubleFlag, _dfValues(8), _regression.DoubleFlag, _output, "", 0)
 							End If
 
 						Case 7
-							If _regression.AllRows = 1 Or Abs(_rowData.RStudent) > 2 And _rowData.RStudent <> -1.7e+308 Then
+							If _regression.AllRows = 1 Or Abs(_rowData.IntervalCount) > 2 And _rowData.IntervalCount <> -1.7e+308 Then
 
 							If _bootstrapCount = 0 Then blockNumber = 1: RegressionReport3.PrintRecordBlock(blockNumber, _activeSectionKind, _regression, _rulers, _output, _factorNames)
 							_bootstrapCount = _bootstrapCount + 1
 
 							_dfValues(1) = _regression.RowUsed(_stepCount)
-							_dfValues(2) = ListSamples.FormatNumberValue(_rowData.XValue, _regression.FormatX)
-							_dfValues(3) = ListSamples.FormatNumberValue(_rowData.Dffits, _regression.FormatStandardDeviation)
-							Ordi = Abs(_rowData.Dffits)
+							_dfValues(2) = ListSamples.FormatNumberValue(_rowData.IntervalScale, _regression.FormatX)
+							_dfValues(3) = ListSamples.FormatNumberValue(_rowData.CenterValue, _regression.FormatStandardDeviation)
+							Ordi = Abs(_rowData.CenterValue)
 							_dfValues(4) = ListSamples.BuildBarGauge(Ordi, _regression.MaxDffits, 15)
 
-							_dfValues(5) = ListSamples.FormatNumberValue(_rowData.CooksD, _regression.FormatStandardDeviation)
-							Ordi = Abs(_rowData.CooksD)
+							_dfValues(5) = ListSamples.FormatNumberValue(_rowData.LowerBound, _regression.FormatStandardDeviation)
+							Ordi = Abs(_rowData.LowerBound)
 							_dfValues(6) = ListSamples.BuildBarGauge(Ordi, _regression.MaxCooksD, 15)
 
-							_dfValues(7) = ListSamples.FormatNumberValue(_rowData.DFBetas(1), _regression.FormatStandardDeviation)
-							Ordi = Abs(_rowData.DFBetas(1))
+							_dfValues(7) = ListSamples.FormatNumberValue(_rowData.IntervalValues(1), _regression.FormatStandardDeviation)
+							Ordi = Abs(_rowData.IntervalValues(1))
 							_dfValues(8) = ListSamples.BuildBarGauge(Ordi, _regression.MaxDFBeta, 15)
 
-							If _rowData.Dffits <> -1.7e+308 Then
+							If _rowData.CenterValue <> -1.7e+308 Then
 								If _regression.SampleCount < 30 Then 		'v3.2.2
-									If Abs(_rowData.Dffits) > 1 Then _dfValues(3) = StringTable.ReadString(975553) & (_dfValues(3))
+									If Abs(_rowData.CenterValue) > 1 Then _dfValues(3) = StringTable.ReadString(975553) & (_dfValues(3))
 								Else
-									If Abs(_rowData.Dffits) > 2 * Sqrt(1 / _regression.SampleCount) Then _dfValues(3) = StringTable.ReadString(975553) & (_dfValues(3))
+									If Abs(_rowData.CenterValue) > 2 * Sqrt(1 / _regression.SampleCount) Then _dfValues(3) = StringTable.ReadString(975553) & (_dfValues(3))
 								End If
 							End If
 
-							If _rowData.CooksD <> -1.7e+308 Then
-								If Abs(_rowData.CooksD) > 0.5 Then _dfValues(5) = StringTable.ReadString(975553) & (_dfValues(5))
-								If Abs(_rowData.CooksD) > 1 Then _dfValues(5) = StringTable.ReadString(195739) & (_dfValues(5))
+							If _rowData.LowerBound <> -1.7e+308 Then
+								If Abs(_rowData.LowerBound) > 0.5 Then _dfValues(5) = StringTable.ReadString(975553) & (_dfValues(5))
+								If Abs(_rowData.LowerBound) > 1 Then _dfValues(5) = StringTable.ReadString(195739) & (_dfValues(5))
 							End If
 
-							If _rowData.DFBetas(1) <> -1.7e+308 Then
+							If _rowData.IntervalValues(1) <> -1.7e+308 Then
 								If _regression.SampleCount < 30 Then 		'v3.2.2
-									If Abs(_rowData.DFBetas(1)) > 1 Then _dfValues(7) = StringTable.ReadString(975553) & (_dfValues(7))
+									If Abs(_rowData.IntervalValues(1)) > 1 Then _dfValues(7) = StringTable.ReadString(975553) & (_dfValues(7))
 								Else
-									If Abs(_rowData.DFBetas(1)) > 2 * Sqrt(1 / _regression.SampleCount) Then _dfValues(7) = StringTable.ReadString(975553) & (_dfValues(7))
+									If Abs(_rowData.IntervalValues(1)) > 2 * Sqrt(1 / _regression.SampleCount) Then _dfValues(7) = StringTable.ReadString(975553) & (_dfValues(7))
 								End If
 							End If
 							AutoReportModule.AppendValues(_dfValues(1), _regression.DoubleFlag, _dfValues(2), 0, _dfValues(3), 0, _dfValues(4), _regression.DoubleFlag, _dfValues(5), _regression.DoubleFlag, _dfValues(6), _regression.DoubleFlag, _dfValues(7), _regression.DoubleFlag, _dfValues(8), _regression.DoubleFlag, _output, "", 0)
 							End If
 
 						Case 8
-							If _regression.AllRows = 1 Or Abs(_rowData.RStudent) > 2 And _rowData.RStudent <> -1.7e+308 Then
+							If _regression.AllRows = 1 Or Abs(_rowData.IntervalCount) > 2 And _rowData.IntervalCount <> -1.7e+308 Then
 
 							If _bootstrapCount = 0 Then blockNumber = 1: RegressionReport3.PrintRecordBlock(blockNumber, _activeSectionKind, _regression, _rulers, _output, _factorNames)
 							_bootstrapCount = _bootstrapCount + 1
 
 							_dfValues(1) = _regression.RowUsed(_stepCount)
-							_dfValues(2) = ListSamples.FormatNumberValue(_rowData.XValue, _regression.FormatX)
-							_dfValues(3) = ListSamples.FormatNumberValue(_rowData.RStudent, _regression.FormatStandardDeviation)
-							Ordi = Abs(_rowData.RStudent)
+							_dfValues(2) = ListSamples.FormatNumberValue(_rowData.IntervalScale, _regression.FormatX)
+							_dfValues(3) = ListSamples.FormatNumberValue(_rowData.IntervalCount, _regression.FormatStandardDeviation)
+							Ordi = Abs(_rowData.IntervalCount)
 							_dfValues(4) = ListSamples.BuildBarGauge(Ordi, _regression.MaxRstudent, 15)
 
-							_dfValues(5) = ListSamples.FormatNumberValue(_rowData.CooksD, _regression.FormatStandardDeviation)
-							Ordi = Abs(_rowData.CooksD)
+							_dfValues(5) = ListSamples.FormatNumberValue(_rowData.LowerBound, _regression.FormatStandardDeviation)
+							Ordi = Abs(_rowData.LowerBound)
 							_dfValues(6) = ListSamples.BuildBarGauge(Ordi, _regression.MaxCooksD, 15)
 
-							_dfValues(7) = ListSamples.FormatNumberValue(_rowData.HatDiagonal, _regression.FormatStandardDeviation)
-							Ordi = Abs(_rowData.HatDiagonal)
+							_dfValues(7) = ListSamples.FormatNumberValue(_rowData.IntervalLevel, _regression.FormatStandardDeviation)
+							Ordi = Abs(_rowData.IntervalLevel)
 							_dfValues(8) = ListSamples.BuildBarGauge(Ordi, _regression.MaxHat, 15)
 
-							If _rowData.CooksD <> -1.7e+308 Then
-								If Abs(_rowData.CooksD) > 0.5 Then _dfValues(5) = StringTable.ReadString(975553) & (_dfValues(5))
-								If Abs(_rowData.CooksD) > 1 Then _dfValues(5) = StringTable.ReadString(195739) & (_dfValues(5))
+							If _rowData.LowerBound <> -1.7e+308 Then
+								If Abs(_rowData.LowerBound) > 0.5 Then _dfValues(5) = StringTable.ReadString(975553) & (_dfValues(5))
+								If Abs(_rowData.LowerBound) > 1 Then _dfValues(5) = StringTable.ReadString(195739) & (_dfValues(5))
 							End If
 
-							If _rowData.RStudent <> -1.7e+308 Then
-								If Abs(_rowData.RStudent) > 2 Then _dfValues(3) = StringTable.ReadString(975553) & (_dfValues(3))
+							If _rowData.IntervalCount <> -1.7e+308 Then
+								If Abs(_rowData.IntervalCount) > 2 Then _dfValues(3) = StringTable.ReadString(975553) & (_dfValues(3))
 							End If
 							AutoReportModule.AppendValues(_dfValues(1), _regression.DoubleFlag, _dfValues(2), 0, _dfValues(3), 0, _dfValues(4), _regression.DoubleFlag, _dfValues(5), _regression.DoubleFlag, _dfValues(6), _regression.DoubleFlag, _dfValues(7), _regression.DoubleFlag, _dfValues(8), _regression.DoubleFlag, _output, "", 0)
 							End If
 
 						Case 9
 							' Inverse prediction sections filter on X rather than on Y.
-							If _regression.AllRows = 1 Or _rowData.XValue = -1.7e+308 Then
+							If _regression.AllRows = 1 Or _rowData.IntervalScale = -1.7e+308 Then
 
 							If _bootstrapCount = 0 Then blockNumber = 1: RegressionReport3.PrintRecordBlock(blockNumber, _activeSectionKind, _regression, _rulers, _output, _factorNames)
 							_bootstrapCount = _bootstrapCount + 1
 
 							_dfValues(1) = _regression.RowUsed(_stepCount)
-							_dfValues(2) = ListSamples.FormatNumberValue(_rowData.YValue, _regression.FormatY)
-							_dfValues(3) = ListSamples.FormatNumberValue(_rowData.XValue, _regression.FormatX)
-							_dfValues(4) = ListSamples.FormatNumberValue(_rowData.PredictedX, _regression.FormatX)
+							_dfValues(2) = ListSamples.FormatNumberValue(_rowData.IntervalSpread, _regression.FormatY)
+							_dfValues(3) = ListSamples.FormatNumberValue(_rowData.IntervalScale, _regression.FormatX)
+							_dfValues(4) = ListSamples.FormatNumberValue(_rowData.IntervalOffset, _regression.FormatX)
 							' The StdError slot of the inverse limits is overwritten with X -
 							' PredictedX before formatting, so X = 5 and PredictedX = 4.6 show
 							' 0.4. It falls back to the marker when either value is the marker.
-							If Not (_rowData.XValue = -1.7e+308) And Not (_rowData.PredictedX = -1.7e+308) Then _rowData.InverseLimits.StdError = _rowData.XValue - _rowData.PredictedX Else _rowData.InverseLimits.StdError = -1.7e+308
-							_dfValues(5) = ListSamples.FormatNumberValue(CDbl(_rowData.InverseLimits.StdError), _regression.FormatX)
-							_dfValues(6) = ListSamples.FormatNumberValue(CDbl(_rowData.InverseLimits.Lower), _regression.FormatX)
-							_dfValues(7) = ListSamples.FormatNumberValue(CDbl(_rowData.InverseLimits.Upper), _regression.FormatX)
+							If Not (_rowData.IntervalScale = -1.7e+308) And Not (_rowData.IntervalOffset = -1.7e+308) Then _rowData.LowerLimitType.StdError = _rowData.IntervalScale - _rowData.IntervalOffset Else _rowData.LowerLimitType.StdError = -1.7e+308
+							_dfValues(5) = ListSamples.FormatNumberValue(CDbl(_rowData.LowerLimitType.StdError), _regression.FormatX)
+							_dfValues(6) = ListSamples.FormatNumberValue(CDbl(_rowData.LowerLimitType.Lower), _regression.FormatX)
+							_dfValues(7) = ListSamples.FormatNumberValue(CDbl(_rowData.LowerLimitType.Upper), _regression.FormatX)
 							AutoReportModule.AppendValues(_dfValues(1), _regression.DoubleFlag, _dfValues(2), _regression.DoubleFlag, _dfValues(3), _regression.DoubleFlag, _dfValues(4), _regression.DoubleFlag, _dfValues(5), _regression.DoubleFlag, _dfValues(6), _regression.DoubleFlag, _dfValues(7), _regression.DoubleFlag, _output, "", 0)
 							End If
 
 						Case 10
-							If _regression.AllRows = 1 Or _rowData.XValue = -1.7e+308 Then
+							If _regression.AllRows = 1 Or _rowData.IntervalScale = -1.7e+308 Then
 
 							If _bootstrapCount = 0 Then blockNumber = 1: RegressionReport3.PrintRecordBlock(blockNumber, _activeSectionKind, _regression, _rulers, _output, _factorNames)
 							_bootstrapCount = _bootstrapCount + 1
 
 							_dfValues(1) = _regression.RowUsed(_stepCount)
-							_dfValues(2) = ListSamples.FormatNumberValue(_rowData.YValue, _regression.FormatY)
-							_dfValues(3) = ListSamples.FormatNumberValue(_rowData.XValue, _regression.FormatX)
-							_dfValues(4) = ListSamples.FormatNumberValue(_rowData.PredictedX, _regression.FormatX)
+							_dfValues(2) = ListSamples.FormatNumberValue(_rowData.IntervalSpread, _regression.FormatY)
+							_dfValues(3) = ListSamples.FormatNumberValue(_rowData.IntervalScale, _regression.FormatX)
+							_dfValues(4) = ListSamples.FormatNumberValue(_rowData.IntervalOffset, _regression.FormatX)
 							' Same difference as in case 9, stored in the inverse mean limits
 							' instead.
-							If Not (_rowData.XValue = -1.7e+308) And Not (_rowData.PredictedX = -1.7e+308) Then _rowData.InverseMeanLimits.StdError = _rowData.XValue - _rowData.PredictedX Else _rowData.InverseMeanLimits.StdError = -1.7e+308
-							_dfValues(5) = ListSamples.FormatNumberValue(CDbl(_rowData.InverseMeanLimits.StdError), _regression.FormatX)
-							_dfValues(6) = ListSamples.FormatNumberValue(CDbl(_rowData.InverseMeanLimits.Lower), _regression.FormatX)
-							_dfValues(7) = ListSamples.FormatNumberValue(CDbl(_rowData.InverseMeanLimits.Upper), _regression.FormatX)
+							If Not (_rowData.IntervalScale = -1.7e+308) And Not (_rowData.IntervalOffset = -1.7e+308) Then _rowData.UpperLimitType.StdError = _rowData.IntervalScale - _rowData.IntervalOffset Else _rowData.UpperLimitType.StdError = -1.7e+308
+							_dfValues(5) = ListSamples.FormatNumberValue(CDbl(_rowData.UpperLimitType.StdError), _regression.FormatX)
+							_dfValues(6) = ListSamples.FormatNumberValue(CDbl(_rowData.UpperLimitType.Lower), _regression.FormatX)
+							_dfValues(7) = ListSamples.FormatNumberValue(CDbl(_rowData.UpperLimitType.Upper), _regression.FormatX)
 							AutoReportModule.AppendValues(_dfValues(1), _regression.DoubleFlag, _dfValues(2), _regression.DoubleFlag, _dfValues(3), _regression.DoubleFlag, _dfValues(4), _regression.DoubleFlag, _dfValues(5), _regression.DoubleFlag, _dfValues(6), _regression.DoubleFlag, _dfValues(7), _regression.DoubleFlag, _output, "", 0)
 							End If
 
 						Case 11
-							If _regression.AllRows = 1 Or _rowData.YValue = -1.7e+308 Then
+							If _regression.AllRows = 1 Or _rowData.IntervalSpread = -1.7e+308 Then
 
 							If _bootstrapCount = 0 Then blockNumber = 1: RegressionReport3.PrintRecordBlock(blockNumber, _activeSectionKind, _regression, _rulers, _output, _factorNames)
 							_bootstrapCount = _bootstrapCount + 1
 
 							_dfValues(1) = _regression.RowUsed(_stepCount)
-							_dfValues(2) = ListSamples.FormatNumberValue(_rowData.XValue, _regression.FormatX)
-							_dfValues(3) = ListSamples.FormatNumberValue(_rowData.YValue, _regression.FormatY)
-							_dfValues(4) = ListSamples.FormatNumberValue(_rowData.Predicted, _regression.FormatY)
-							_dfValues(5) = ListSamples.FormatNumberValue(CDbl(_rowData.BandLimits.StdError), _regression.FormatStandardError)
-							_dfValues(6) = ListSamples.FormatNumberValue(CDbl(_rowData.BandLimits.Lower), _regression.FormatY)
-							_dfValues(7) = ListSamples.FormatNumberValue(CDbl(_rowData.BandLimits.Upper), _regression.FormatY)
+							_dfValues(2) = ListSamples.FormatNumberValue(_rowData.IntervalScale, _regression.FormatX)
+							_dfValues(3) = ListSamples.FormatNumberValue(_rowData.IntervalSpread, _regression.FormatY)
+							_dfValues(4) = ListSamples.FormatNumberValue(_rowData.CenterStdError, _regression.FormatY)
+							_dfValues(5) = ListSamples.FormatNumberValue(CDbl(_rowData.CenterLimitType.StdError), _regression.FormatStandardError)
+							_dfValues(6) = ListSamples.FormatNumberValue(CDbl(_rowData.CenterLimitType.Lower), _regression.FormatY)
+							_dfValues(7) = ListSamples.FormatNumberValue(CDbl(_rowData.CenterLimitType.Upper), _regression.FormatY)
 							AutoReportModule.AppendValues(_dfValues(1), _regression.DoubleFlag, _dfValues(2), _regression.DoubleFlag, _dfValues(3), _regression.DoubleFlag, _dfValues(4), _regression.DoubleFlag, _dfValues(5), _regression.DoubleFlag, _dfValues(6), _regression.DoubleFlag, _dfValues(7), _regression.DoubleFlag, _output, "", 0)
 							End If
 
 						Case 12
-							If _regression.AllRows = 1 Or _rowData.YValue = -1.7e+308 Then
+							If _regression.AllRows = 1 Or _rowData.IntervalSpread = -1.7e+308 Then
 
 							If _bootstrapCount = 0 Then blockNumber = 1: RegressionReport3.PrintRecordBlock(blockNumber, _activeSectionKind, _regression, _rulers, _output, _factorNames)
 							_bootstrapCount = _bootstrapCount + 1
 
 							_dfValues(1) = _regression.RowUsed(_stepCount)
-							_dfValues(2) = ListSamples.FormatNumberValue(_rowData.XValue, _regression.FormatX)
-							_dfValues(3) = ListSamples.FormatNumberValue(_rowData.YValue, _regression.FormatY)
-							_dfValues(4) = ListSamples.FormatNumberValue(_rowData.Predicted, _regression.FormatY)
-							_dfValues(5) = ListSamples.FormatNumberValue(_rowData.Residual, _regression.FmtRes)
+							_dfValues(2) = ListSamples.FormatNumberValue(_rowData.IntervalScale, _regression.FormatX)
+							_dfValues(3) = ListSamples.FormatNumberValue(_rowData.IntervalSpread, _regression.FormatY)
+							_dfValues(4) = ListSamples.FormatNumberValue(_rowData.CenterStdError, _regression.FormatY)
+							_dfValues(5) = ListSamples.FormatNumberValue(_rowData.IntervalMean, _regression.FmtRes)
 
 							' _rowIndex tracks the last filled column, so weight and frequency
 							' pack from column 6. With no weight, frequency lands in column 6.
 							_rowIndex = 5
 							If _regression.WP > 0 Then
 								_rowIndex = _rowIndex + 1
-								_dfValues(_rowIndex) = ListSamples.FormatNumberValue(_rowData.Weight, _regression.FmtRes)
+								_dfValues(_rowIndex) = ListSamples.FormatNumberValue(_rowData.IntervalRatio, _regression.FmtRes)
 							End If
 							If _regression.FP > 0 Then
 								_rowIndex = _rowIndex + 1
-								_dfValues(_rowIndex) = ListSamples.FormatNumberValue(_rowData.Frequency, _regression.FmtRes)
+								_dfValues(_rowIndex) = ListSamples.FormatNumberValue(_rowData.IntervalStdError, _regression.FmtRes)
 							End If
 							AutoReportModule.AppendValues(_dfValues(1), _regression.DoubleFlag, _dfValues(2), _regression.DoubleFlag, _dfValues(3), _regression.DoubleFlag, _dfValues(4), _regression.DoubleFlag, _dfValues(5), _regression.DoubleFlag, _dfValues(6), _regression.DoubleFlag, _dfValues(7), _regression.DoubleFlag, _output, "", 0)
 							End If
 
 						Case 13
-							If _regression.AllRows = 1 Or _rowData.YValue = -1.7e+308 Then
+							If _regression.AllRows = 1 Or _rowData.IntervalSpread = -1.7e+308 Then
 
 							If _bootstrapCount = 0 Then blockNumber = 1: RegressionReport3.PrintRecordBlock(blockNumber, _activeSectionKind, _regression, _rulers, _output, _factorNames)
 							_bootstrapCount = _bootstrapCount + 1
 
 							' Grid rows have no data row number, so column 1 holds X and only five
 							' columns are written.
-							_dfValues(1) = ListSamples.FormatNumberValue(_rowData.XValue, _regression.FormatX)
-							_dfValues(2) = ListSamples.FormatNumberValue(_rowData.Predicted, _regression.FormatY)
-							_dfValues(3) = ListSamples.FormatNumberValue(CDbl(_rowData.MeanLimits.StdError), _regression.FormatStandardError)
-							_dfValues(4) = ListSamples.FormatNumberValue(CDbl(_rowData.MeanLimits.Lower), _regression.FormatY)
-							_dfValues(5) = ListSamples.FormatNumberValue(CDbl(_rowData.MeanLimits.Upper), _regression.FormatY)
+							_dfValues(1) = ListSamples.FormatNumberValue(_rowData.IntervalScale, _regression.FormatX)
+							_dfValues(2) = ListSamples.FormatNumberValue(_rowData.CenterStdError, _regression.FormatY)
+							_dfValues(3) = ListSamples.FormatNumberValue(CDbl(_rowData.CenterUpperLimitType.StdError), _regression.FormatStandardError)
+							_dfValues(4) = ListSamples.FormatNumberValue(CDbl(_rowData.CenterUpperLimitType.Lower), _regression.FormatY)
+							_dfValues(5) = ListSamples.FormatNumberValue(CDbl(_rowData.CenterUpperLimitType.Upper), _regression.FormatY)
 							AutoReportModule.AppendValues(_dfValues(1), _regression.DoubleFlag, _dfValues(2), _regression.DoubleFlag, _dfValues(3), _regression.DoubleFlag, _dfValues(4), _regression.DoubleFlag, _dfValues(5), _regression.DoubleFlag, _output, "", 0)
 							End If
 
 						Case 14
-							If _regression.AllRows = 1 Or _rowData.YValue = -1.7e+308 Then
+							If _regression.AllRows = 1 Or _rowData.IntervalSpread = -1.7e+308 Then
 
 							If _bootstrapCount = 0 Then blockNumber = 1: RegressionReport3.PrintRecordBlock(blockNumber, _activeSectionKind, _regression, _rulers, _output, _factorNames)
 							_bootstrapCount = _bootstrapCount + 1
 
-							_dfValues(1) = ListSamples.FormatNumberValue(_rowData.XValue, _regression.FormatX)
-							_dfValues(2) = ListSamples.FormatNumberValue(_rowData.Predicted, _regression.FormatY)
-							_dfValues(3) = ListSamples.FormatNumberValue(CDbl(_rowData.PredictionLimits.StdError), _regression.FormatStandardError)
-							_dfValues(4) = ListSamples.FormatNumberValue(CDbl(_rowData.PredictionLimits.Lower), _regression.FormatY)
-							_dfValues(5) = ListSamples.FormatNumberValue(CDbl(_rowData.PredictionLimits.Upper), _regression.FormatY)
+							_dfValues(1) = ListSamples.FormatNumberValue(_rowData.IntervalScale, _regression.FormatX)
+							_dfValues(2) = ListSamples.FormatNumberValue(_rowData.CenterStdError, _regression.FormatY)
+							_dfValues(3) = ListSamples.FormatNumberValue(CDbl(_rowData.CenterLowerLimitType.StdError), _regression.FormatStandardError)
+							_dfValues(4) = ListSamples.FormatNumberValue(CDbl(_rowData.CenterLowerLimitType.Lower), _regression.FormatY)
+							_dfValues(5) = ListSamples.FormatNumberValue(CDbl(_rowData.CenterLowerLimitType.Upper), _regression.FormatY)
 							AutoReportModule.AppendValues(_dfValues(1), _regression.DoubleFlag, _dfValues(2), _regression.DoubleFlag, _dfValues(3), _regression.DoubleFlag, _dfValues(4), _regression.DoubleFlag, _dfValues(5), _regression.DoubleFlag, _output, "", 0)
 							End If
 

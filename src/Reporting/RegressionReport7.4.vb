@@ -177,31 +177,31 @@ Namespace Reporting
                                     ProcDataHelpers.StoreDouble(_currentRow.CenterStdError, _linReg.RowUsed(_rowIndex), Index, 0)
 
                                 Case 2
-                                    ProcDataHelpers.StoreDouble(_currentRow.MeanLimits.StdError, _linReg.RowUsed(_rowIndex), Index, 0)
+                                    ProcDataHelpers.StoreDouble(_currentRow.CenterUpperLimitType.StdError, _linReg.RowUsed(_rowIndex), Index, 0)
 
                                 Case 3
-                                    ProcDataHelpers.StoreDouble(_currentRow.MeanLimits.Lower, _linReg.RowUsed(_rowIndex), Index, 0)
+                                    ProcDataHelpers.StoreDouble(_currentRow.CenterUpperLimitType.Lower, _linReg.RowUsed(_rowIndex), Index, 0)
 
                                 Case 4
-                                    ProcDataHelpers.StoreDouble(_currentRow.MeanLimits.Upper, _linReg.RowUsed(_rowIndex), Index, 0)
+                                    ProcDataHelpers.StoreDouble(_currentRow.CenterUpperLimitType.Upper, _linReg.RowUsed(_rowIndex), Index, 0)
 
                                 Case 5
-                                    ProcDataHelpers.StoreDouble(_currentRow.IndividualLimits.StdError, _linReg.RowUsed(_rowIndex), Index, 0)
+                                    ProcDataHelpers.StoreDouble(_currentRow.CenterLowerLimitType.StdError, _linReg.RowUsed(_rowIndex), Index, 0)
 
                                 Case 6
-                                    ProcDataHelpers.StoreDouble(_currentRow.IndividualLimits.Lower, _linReg.RowUsed(_rowIndex), Index, 0)
+                                    ProcDataHelpers.StoreDouble(_currentRow.CenterLowerLimitType.Lower, _linReg.RowUsed(_rowIndex), Index, 0)
 
                                 Case 7
-                                    ProcDataHelpers.StoreDouble(_currentRow.IndividualLimits.Upper, _linReg.RowUsed(_rowIndex), Index, 0)
+                                    ProcDataHelpers.StoreDouble(_currentRow.CenterLowerLimitType.Upper, _linReg.RowUsed(_rowIndex), Index, 0)
 
                                 Case 8
-                                    ProcDataHelpers.StoreDouble(_currentRow.StandardizedResidual, _linReg.RowUsed(_rowIndex), Index, 0)
+                                    ProcDataHelpers.StoreDouble(_currentRow.IntervalEstimate, _linReg.RowUsed(_rowIndex), Index, 0)
 
                                 Case 9
-                                    ProcDataHelpers.StoreDouble(_currentRow.MeanBand.Lower, _linReg.RowUsed(_rowIndex), Index, 0)
+                                    ProcDataHelpers.StoreDouble(_currentRow.CenterLimitType.Lower, _linReg.RowUsed(_rowIndex), Index, 0)
 
                                 Case 10
-                                    ProcDataHelpers.StoreDouble(_currentRow.MeanBand.Upper, _linReg.RowUsed(_rowIndex), Index, 0)
+                                    ProcDataHelpers.StoreDouble(_currentRow.CenterLimitType.Upper, _linReg.RowUsed(_rowIndex), Index, 0)
 
                                 Case 11
                                     ProcDataHelpers.StoreDouble(_currentRow.IndividualBand.Lower, _linReg.RowUsed(_rowIndex), Index, 0)
@@ -219,23 +219,23 @@ Namespace Reporting
                                     ProcDataHelpers.StoreDouble(_currentRow.IntervalLevel, _linReg.RowUsed(_rowIndex), Index, 0)
 
                                 Case 16
-                                    ProcDataHelpers.StoreDouble(_currentRow.CooksD, _linReg.RowUsed(_rowIndex), Index, 0)
+                                    ProcDataHelpers.StoreDouble(_currentRow.LowerBound, _linReg.RowUsed(_rowIndex), Index, 0)
 
                                 Case 17
-                                    ProcDataHelpers.StoreDouble(_currentRow.Dffits, _linReg.RowUsed(_rowIndex), Index, 0)
+                                    ProcDataHelpers.StoreDouble(_currentRow.CenterValue, _linReg.RowUsed(_rowIndex), Index, 0)
 
                                 Case 18
                                     ' With an intercept both DFBETAS go to two columns. Without
                                     ' one, only index 1 is stored.
                                     If _linReg.NoIntercept = 0 Then
-                                        ProcDataHelpers.StoreDouble(_currentRow.Dfbetas(0), _linReg.RowUsed(_rowIndex), Index, 0)
-                                        ProcDataHelpers.StoreDouble(_currentRow.Dfbetas(1), _linReg.RowUsed(_rowIndex), Index, 1)
+                                        ProcDataHelpers.StoreDouble(_currentRow.IntervalValues(0), _linReg.RowUsed(_rowIndex), Index, 0)
+                                        ProcDataHelpers.StoreDouble(_currentRow.IntervalValues(1), _linReg.RowUsed(_rowIndex), Index, 1)
                                     Else
-                                        ProcDataHelpers.StoreDouble(_currentRow.Dfbetas(1), _linReg.RowUsed(_rowIndex), Index, 0)
+                                        ProcDataHelpers.StoreDouble(_currentRow.IntervalValues(1), _linReg.RowUsed(_rowIndex), Index, 0)
                                     End If
 
                                 Case 19
-                                    ProcDataHelpers.StoreDouble(_currentRow.CovRatio, _linReg.RowUsed(_rowIndex), Index, 0)
+                                    ProcDataHelpers.StoreDouble(_currentRow.UpperBound, _linReg.RowUsed(_rowIndex), Index, 0)
 
                                 Case 20
                                     ProcDataHelpers.StoreDouble(_currentRow.InverseX, _linReg.RowUsed(_rowIndex), Index, 0)

@@ -104,6 +104,77 @@ Public Class RegressionTests
         ' 5.46428571 beside the residuals' 3.2, and PRESS R^2 = 1 - 7.28188776 / 6 = -0.21364796.
         ' Durbin-Watson: successive differences 1.4, 0.4, -1.6, 0.4 square to 4.84, and
         ' 4.84 / 2.4 = 2.01666667.
+        ' Every row (slot 15) is listed with its mean's limits (30) and its influence (37). At
+        ' x = 1 the mean's standard error is Sqrt(0.8 * 0.6) = 0.69282032 and its limits are
+        ' 2.8 -/+ 3.18244631 * 0.69282032 = 0.59513652 and 5.00486348. Without row 1 the fit is
+        ' y = 3.8 + 0.2x with s(1)^2 = (2.4 - 0.64 / 0.4) / 2 = 0.4, so RStudent = -0.8 /
+        ' Sqrt(0.4 * 0.4) = -2, DFFITS = -2 * Sqrt(0.6 / 0.4) = -2.44948974, Cook's D =
+        ' 0.64 / (2 * 0.8) * 0.6 / 0.16 = 1.5, COVRATIO = (0.4 / 0.8)^2 / 0.4 = 0.625 and the
+        ' DFBETAS (2.2 - 3.8) / Sqrt(0.4 * 1.1) = -2.41209076 and (0.6 - 0.2) / Sqrt(0.4 * 0.1) = 2.
+        Dim panel As ZENDEZO.PanelFrm = SimpleRegressionPanel(170)
+        panel.PanelObjects(15).V(0) = 1
+        panel.PanelObjects(30).V(0) = 1
+        panel.PanelObjects(37).V(0) = 1
+
+        Dim report As String = ListedReport(Sub()
+                                                Dim procId As Integer = 153
+                                                Dim newProc As New RegressionReport7
+                                                newProc.BuildResidualPlots(procId, panel.PanelObjects, panel)
+                                            End Sub)
+
+        ' The cells of a row stand side by side, unrounded: intercept and slope, their lower and
+        ' upper limits and standard errors; R^2 and the root MSE (the first commit's own labels);
+        ' the Durbin-Watson statistic; PRESS beside the residual sum of squares, the absolute
+        ' sums, PRESS R^2 beside R^2; row 1's x, y, fitted value, the mean's standard error and
+        ' limits; row 1's RStudent, DFFITS, Cook's D, COVRATIO and DFBETAS.
+        Assert.Contains("2.20.6000000000000", report)
+        Assert.Contains("-0.300131745291", report)
+        Assert.Contains("1.500131745291", report)
+        Assert.Contains("0.9380831519646820.2828427124746", report)
+        Assert.Contains("R-Squared: 0.6000000000000", report)
+        Assert.Contains("Root Mean Square Error:0.894427190999", report)
+        Assert.Contains("2.016666666666", report)
+        Assert.Contains("7.2818877551020", report)
+        Assert.Contains("5.464285714285723.2", report)
+        Assert.Contains("-0.2136479591836", report)
+        Assert.Contains("1122.80.6928203230275480.5951365227", report)
+        Assert.Contains("5.0048634772", report)
+        AssertInfluenceOfRowOne(report)
+    End Sub
+
+    <Fact>
+    Public Sub SimpleRegressionWithPlotsReportsTheSameFitAndInfluence()
+        ' Procedure 540 (RegressionReport2) runs the regression of procedure 153 from its own
+        ' panel (ReportLayouts.BuildDialog, Case 540), which takes the confidence level in slot
+        ' 173: the same fit, PRESS and PRESS R^2, mean limits and influence of row 1 as above.
+        Dim panel As ZENDEZO.PanelFrm = SimpleRegressionPanel(200)
+        panel.PanelObjects(173).V(0) = "95"
+        panel.PanelObjects(15).V(0) = 1
+        panel.PanelObjects(30).V(0) = 1
+        panel.PanelObjects(37).V(0) = 1
+
+        Dim report As String = ListedReport(Sub()
+                                                Dim procId As Integer = 540
+                                                Dim newProc As New RegressionReport2
+                                                newProc.BuildRegressionPlots(procId, panel.PanelObjects, panel)
+                                            End Sub)
+
+        Assert.Contains("2.20.6000000000000", report)
+        Assert.Contains("2.016666666666", report)
+        Assert.Contains("7.2818877551020", report)
+        Assert.Contains("-0.2136479591836", report)
+        Assert.Contains("1122.80.6928203230275480.5951365227", report)
+        AssertInfluenceOfRowOne(report)
+    End Sub
+
+    ''' <summary>
+    ''' Y 2, 4, 5, 4, 5 typed against X 1 to 5, the report windows, and the slots a simple
+    ''' regression reads: response column 2 on X column 1 with no frequency or weight column,
+    ''' alpha 0.05 for the limits and for the tests, no X values to predict at, and the summary
+    ''' (16), coefficient (21), serial correlation (25) and PRESS (26) sections; no plots, the
+    ''' first entry of each number format list.
+    ''' </summary>
+    Private Shared Function SimpleRegressionPanel(ByVal lastSlot As Integer) As ZENDEZO.PanelFrm
         Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
         Dim ys() As Double = {2, 4, 5, 4, 5}
         For row As Integer = 0 To 4
@@ -113,13 +184,7 @@ Public Class RegressionTests
         ProcedureRun.OpenReportWindows()
         ' The row limit of the Durbin-Watson test, 500 as the start reads it by default.
         GlobalSettings.MaximumRowHeight = 500
-
-        ' The slots procedure 153 reads (no layout builder holds its panel): response column 2 on
-        ' X column 1 with no frequency or weight column, alpha 0.05 for the limits and for the
-        ' tests, no X values to predict at, and the summary (16), coefficient (21), serial
-        ' correlation (25) and PRESS (26) sections; no plots, the first entry of each number
-        ' format list; the output storage slots reach 167.
-        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(170)
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(lastSlot)
         panel.PanelObjects(1).V(0) = "2"
         panel.PanelObjects(2).V(0) = "1"
         panel.PanelObjects(3).V(0) = ""
@@ -131,27 +196,29 @@ Public Class RegressionTests
         panel.PanelObjects(21).V(0) = 1
         panel.PanelObjects(25).V(0) = 1
         panel.PanelObjects(26).V(0) = 1
+        Return panel
+    End Function
 
-        Dim procId As Integer = 153
-        Dim newProc As New RegressionReport7
-        newProc.BuildResidualPlots(procId, panel.PanelObjects, panel)
+    ''' <summary>
+    ''' The report that run writes. Rows are listed only up to the options window's row limit,
+    ''' which the start leaves 0 (its default is kept in the blank string store), so the limit
+    ''' is set here as a user sets it in that window.
+    ''' </summary>
+    Private Shared Function ListedReport(ByVal run As Action) As String
+        Dim rowLimit As Integer = GlobalSettings.DefaultRowHeight
+        GlobalSettings.DefaultRowHeight = 100
+        Try
+            run()
+        Finally
+            GlobalSettings.DefaultRowHeight = rowLimit
+        End Try
         GlobalSettings.IsProbabilityCalculated = False
+        Return GlobalSettings.LastOutputForm.TextControl1.Text
+    End Function
 
-        ' The cells of a row stand side by side, unrounded: intercept and slope, their lower and
-        ' upper limits and standard errors; R^2 and the root MSE (the first commit's own labels);
-        ' the Durbin-Watson statistic; PRESS beside the residual sum of squares, the absolute
-        ' sums, PRESS R^2 beside R^2.
-        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
-        Assert.Contains("2.20.6000000000000", report)
-        Assert.Contains("-0.300131745291", report)
-        Assert.Contains("1.500131745291", report)
-        Assert.Contains("0.9380831519646820.2828427124746", report)
-        Assert.Contains("R-Squared: 0.6000000000000", report)
-        Assert.Contains("Root Mean Square Error:0.894427190999", report)
-        Assert.Contains("2.016666666666", report)
-        Assert.Contains("7.2818877551020", report)
-        Assert.Contains("5.464285714285723.2", report)
-        Assert.Contains("-0.2136479591836", report)
+    ''' <summary>Row 1's RStudent, DFFITS, Cook's D, COVRATIO and DFBETAS, side by side.</summary>
+    Private Shared Sub AssertInfluenceOfRowOne(ByVal report As String)
+        Assert.Matches("1-2\.0000000000\d*-2\.4494897427\d*1\.5000000000\d*0\.62499999999\d*-2\.4120907566\d*2\.0000000000", report)
     End Sub
 
     <Fact>
