@@ -1,7 +1,9 @@
 ''' <summary>
 ''' The minimum-cost flow procedure of the procedure window (id 369) builds a linear program from
 ''' the arcs and nodes in the data window, solves it through the LinearProgram stand-in
-''' (MathNet.Numerics) and writes the flows and the least cost into the report window.
+''' (MathNet.Numerics) and writes the flows and the least cost into the report window; the
+''' transshipment (380) solves it with no capacities. The minimum spanning tree (366), shortest
+''' route (367) and maximum flow (368) read their networks the same way.
 ''' </summary>
 Public Class OptimizationTests
 
@@ -75,6 +77,87 @@ Public Class OptimizationTests
         Finally
             RemoveHandler System.Windows.Forms.Application.ThreadException, keepFault
         End Try
+    End Function
+
+    <Fact>
+    Public Sub MinimumSpanningTreeTakesTheShortestBranchesThatJoinNewNodes()
+        ' Branches AB 4, BC 3, AC 10, CD 2: from the shortest up, CD 2, BC 3 and AB 4 each join a
+        ' node not yet reached; AC 10 would close a loop. The tree's length is 2 + 3 + 4 = 9. One
+        ' line per branch of the tree (from, to, length), then the total.
+        Dim panel As ZENDEZO.PanelFrm = NetworkPanel({{"A", "B", 4}, {"B", "C", 3}, {"A", "C", 10}, {"C", "D", 2}})
+        Dim procId As Integer = 366
+        Dim newProc As New ZENDEZO.MinSpanTreeCode
+        newProc.BuildReport(procId, panel.PanelObjects, panel)
+        Dim shown As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("CD2], BC3], AB4], ], 9]", shown)
+    End Sub
+
+    <Fact>
+    Public Sub ShortestRouteGoesRoundTheLongArc()
+        ' Arcs AB 4, BC 3, AC 10, CD 2 from A (slot 11) to C (slot 12): A-B-C is 4 + 3 = 7, shorter
+        ' than the direct arc of 10.
+        Dim panel As ZENDEZO.PanelFrm = NetworkPanel({{"A", "B", 4}, {"B", "C", 3}, {"A", "C", 10}, {"C", "D", 2}})
+        panel.PanelObjects(11).V(0) = "A"
+        panel.PanelObjects(12).V(0) = "C"
+        Dim procId As Integer = 367
+        Dim newProc As New ZENDEZO.ShortestRouteCode
+        newProc.SolveRoute(procId, panel.PanelObjects, panel)
+        Dim shown As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("AB4], BC3], ], 7]", shown)
+    End Sub
+
+    <Fact>
+    Public Sub MaximumFlowFillsTheCutIntoTheSink()
+        ' Capacities SA 3, SB 2, AB 1, AT 2, BT 3 from S to T: the arcs into T carry at most
+        ' 2 + 3 = 5, and S can send 3 + 2 = 5 (A passes 2 on to T and 1 to B), so every arc runs
+        ' full. One line per arc that carries flow (from, to, capacity, flow), then the total 5.
+        Dim panel As ZENDEZO.PanelFrm = NetworkPanel({{"S", "A", 3}, {"S", "B", 2}, {"A", "B", 1}, {"A", "T", 2}, {"B", "T", 3}})
+        panel.PanelObjects(11).V(0) = "S"
+        panel.PanelObjects(12).V(0) = "T"
+        Dim procId As Integer = 368
+        Dim newProc As New ZENDEZO.MaxFlowCode
+        newProc.RunMaxFlow(procId, panel.PanelObjects, panel)
+        Dim shown As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("SA33], SB22], AB11], AT22], BT33], ], 5]", shown)
+    End Sub
+
+    <Fact>
+    Public Sub TransshipmentShipsEverythingOnTheCheapestArc()
+        ' Procedure 380 runs the minimum-cost program above with no capacities: the two arcs from
+        ' S to T cost 3 and 5, S supplies 6 and T takes 6, so all 6 go on the cheap arc, cost 18.
+        Dim panel As ZENDEZO.PanelFrm = NetworkPanel({{"S", "T", 3, "S", 6}, {"S", "T", 5, "T", -6}})
+        panel.PanelObjects(15).V(0) = "4"
+        panel.PanelObjects(16).V(0) = "5"
+        Dim procId As Integer = 380
+        Dim newProc As New ZENDEZO.TransshipmentCode
+        newProc.RunReport(procId, panel.PanelObjects, panel)
+        Dim shown As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("ST36], ], 18]", shown)
+        Assert.DoesNotContain("ST5", shown.Substring(0, shown.IndexOf("18]")))
+    End Sub
+
+    ''' <summary>
+    ''' The data window emptied as the start leaves it with the arcs typed in (from, to, value
+    ''' and any further columns), the report windows, and the panel that the network procedures
+    ''' read: value column 3 (slot 1), from-node column 1 (slot 2), to-node column 2 (slot 3),
+    ''' the result (6) and the arcs as read (5). The blank store's column separator is empty, so
+    ''' the cells of a line run together and lines end in "], ".
+    ''' </summary>
+    Private Shared Function NetworkPanel(ByVal cells(,) As Object) As ZENDEZO.PanelFrm
+        Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
+        For r As Integer = 0 To cells.GetLength(0) - 1
+            For c As Integer = 0 To cells.GetLength(1) - 1
+                grid.Sheet.SetValue(r, c, cells(r, c))
+            Next c
+        Next r
+        ProcedureRun.OpenReportWindows()
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(20)
+        panel.PanelObjects(1).V(0) = "3"
+        panel.PanelObjects(2).V(0) = "1"
+        panel.PanelObjects(3).V(0) = "2"
+        panel.PanelObjects(5).V(0) = 1
+        panel.PanelObjects(6).V(0) = 1
+        Return panel
     End Function
 
 End Class
