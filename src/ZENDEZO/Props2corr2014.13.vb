@@ -5,7 +5,7 @@ Namespace ZENDEZO
 
             ' With no results the whole section is skipped, so no title, table or footer is
             ' written.
-            If _detailItem.ResultCount <> 0 Then
+            If _detailItem.TailCheckEnabled <> 0 Then
 
                 RangeText = Reporting.StringTable.ReadString(1305205) & _detailItem.RatioEquivalence.LowBound & Reporting.StringTable.ReadString(1305222) & _detailItem.RatioEquivalence.UpBound
                 LabelSuffix = Reporting.StringTable.ReadString(993689)

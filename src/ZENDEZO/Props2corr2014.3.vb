@@ -30,13 +30,13 @@ Partial Public NotInheritable Class Props2corr2014
         _options.TestStatFormat = Reporting.ListSamples.BuildPatternForLevel(_panelObjects(20).V(0), _currentRow)
         _options.MeanFormat = Reporting.ListSamples.BuildPatternForLevel(_panelObjects(15).V(0), _currentRow)
         ' These reuse the options' panel indexes; change both sets together or the two disagree.
-        _detailItem.DifferenceFormat = Reporting.ListSamples.BuildPatternForLevel(_panelObjects(457).V(0), _currentRow)
+        _detailItem.NumberFormat2 = Reporting.ListSamples.BuildPatternForLevel(_panelObjects(457).V(0), _currentRow)
         _detailItem.MeanFormat = Reporting.ListSamples.BuildPatternForLevel(_panelObjects(15).V(0), _currentRow)
         _detailItem.ProbabilityFormat = Reporting.ListSamples.BuildPatternForLevel(_panelObjects(7).V(0), _currentRow)
         _detailItem.CountFormat = Reporting.ListSamples.BuildPatternForLevel(_panelObjects(19).V(0), _currentRow)
         _detailItem.StatisticFormat = Reporting.ListSamples.BuildPatternForLevel(_panelObjects(20).V(0), _currentRow)
         ' Ratio and odds-ratio patterns are set only on the result set.
-        _detailItem.RatioFormat = Reporting.ListSamples.BuildPatternForLevel(_panelObjects(508).V(0), _currentRow)
+        _detailItem.NumberFormatUnit = Reporting.ListSamples.BuildPatternForLevel(_panelObjects(508).V(0), _currentRow)
         _detailItem.OddsRatioFormat = Reporting.ListSamples.BuildPatternForLevel(_panelObjects(509).V(0), _currentRow)
     End Sub
 

@@ -8,7 +8,7 @@ Partial Public NotInheritable Class Props2corr2014
     Private Sub RunAnalysis()
 
         ' An empty result set adds nothing to the header at all, not even the title.
-        If _detailItem.Count <> 0 Then
+        If _detailItem.Flag99 <> 0 Then
 
             RangeText = StringTable.ReadString(1303660) & _detailItem.DiffEquivalence.LowBound & StringTable.ReadString(1303681) & _detailItem.DiffEquivalence.UpBound
             LabelSuffix = StringTable.ReadString(993689)
