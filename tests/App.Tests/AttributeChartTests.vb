@@ -1,0 +1,58 @@
+''' <summary>
+''' The attribute control charts of the procedure window as PanelFrm dispatches them: the p chart
+''' (352, XbarChartBuilder2), the np chart (353, XbarChartBuilder3) and the u chart (355,
+''' ControlChartBuilder4), each reading a sample-size column and a count column typed into the data
+''' window.
+''' </summary>
+Public Class AttributeChartTests
+
+    <Theory>
+    <InlineData(352, "100.38953079134")>
+    <InlineData(353, "10.120], 20.220], 30.1520], 40.0520], 50.2520]")>
+    <InlineData(355, "10.120], 20.220], 30.1520], 40.0520], 50.2520]")>
+    Public Sub AttributeChartsReportTheirLimitsOrSubgroups(ByVal procId As Integer, ByVal expected As String)
+        ' Counts 2, 4, 3, 1, 5 in samples of 20: proportions (and defects per unit) 0.1, 0.2,
+        ' 0.15, 0.05 and 0.25. The p chart's centre is 15 / 100 = 0.15 and its sigma
+        ' Sqrt(0.15 * 0.85 / 20) = 0.07984360, so its 3-sigma limits are 0.15 - 0.23953080 (below 0,
+        ' so 0) and 0.38953080, written under segment 1. The np and u charts list each subgroup's
+        ' row, proportion and sample size. The cells of a row stand side by side, as their
+        ' separators are blank.
+        Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
+        Dim counts() As Double = {2, 4, 3, 1, 5}
+        For row As Integer = 0 To 4
+            grid.Sheet.SetValue(row, 0, counts(row))
+            grid.Sheet.SetValue(row, 1, 20.0)
+        Next
+        ProcedureRun.OpenReportWindows()
+        Values.NumberFormat = Globalization.CultureInfo.CurrentCulture.NumberFormat
+
+        ' The slots their panels (FormLayouts2, cases 352 to 355) fill and the entries read:
+        ' sample sizes in column 2 (slot 1), counts in column 1 (slot 2), no label columns (3, 228),
+        ' all rows in both passes (5, 9), no stages (239, 240), 3-sigma limits and no secondary ones
+        ' (13, 14), no specification limits (31, 32), a computed centre (33 to 35), no subtitles
+        ' (36, 37), no chart (62) and no data storage (253).
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(266)
+        For Each textSlot As Integer In {3, 31, 32, 34, 35, 36, 37, 72, 217, 219, 221, 223, 227, 228}
+            panel.PanelObjects(textSlot).V(0) = ""
+        Next
+        panel.PanelObjects(1).V(0) = "2"
+        panel.PanelObjects(2).V(0) = "1"
+        panel.PanelObjects(13).V(0) = "3"
+        panel.PanelObjects(14).V(0) = "0"
+
+        Select Case procId
+            Case 352
+                Dim newProc As New XbarChartBuilder2
+                newProc.BuildXbarChart(procId, panel.PanelObjects, panel)
+            Case 353
+                Dim newProc As New XbarChartBuilder3
+                newProc.BuildXbarChart(procId, panel.PanelObjects, panel)
+            Case 355
+                Dim newProc As New ControlChartBuilder4
+                newProc.LoadXbarChart(procId, panel.PanelObjects, panel)
+        End Select
+        GlobalSettings.IsProbabilityCalculated = False
+        Assert.Contains(expected, GlobalSettings.LastOutputForm.TextControl1.Text)
+    End Sub
+
+End Class
