@@ -1,0 +1,60 @@
+''' <summary>
+''' The curve fit over a family of power models (procedure 356, FitReportWriter2, as PanelFrm
+''' dispatches it): a response and a predictor typed into the data window, every one- and two-term
+''' model of the family fitted, and the report window ranking them by R-squared.
+''' </summary>
+Public Class CurveFitTests
+
+    <Fact>
+    Public Sub PowerModelsAreRankedByTheirRSquared()
+        ' Y 2, 4, 5, 4, 5 on X 1 to 5. A one-term model y = a + b f(x) has the R-squared of the
+        ' straight line in f(x), Sxy^2 / (Sxx Syy): for f(x) = x it is 6^2 / (10 * 6) = 0.6; for
+        ' f(x) = 1/x the values 1, 1/2, 1/3, 1/4, 1/5 have Sxx = 0.42694444 and Sxy = -1.48333333,
+        ' so 2.20027778 / (0.42694444 * 6) = 0.85181274; for f(x) = 1/x^2, 0.87392826. Each line of
+        ' the ranking holds the model's rank, its terms, its R-squared and its difference from the
+        ' best; the best of the family, a two-term model, reaches 0.87478653, so the straight line
+        ' lies 0.6 - 0.87478653 = -0.27478653 below it.
+        Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
+        Dim ys() As Double = {2, 4, 5, 4, 5}
+        For row As Integer = 0 To 4
+            grid.Sheet.SetValue(row, 0, CDbl(row + 1))
+            grid.Sheet.SetValue(row, 1, ys(row))
+        Next
+        ProcedureRun.OpenReportWindows()
+        Values.NumberFormat = Globalization.CultureInfo.CurrentCulture.NumberFormat
+
+        ' The slots its panel (ReportPageModule, case 356) fills and its entry reads: response
+        ' column 2 untransformed (slot 1, transform list 2 at its sixth entry, the identity),
+        ' predictor column 1 (3), the whole family (45 at 0) with its default model boxes, the
+        ' Marquardt settings (starting lambda 0.01, raised 10-fold and lowered 10-fold, no Nash
+        ' step, 100 iterations) and 95% limits, the estimation, R-squared and ranking sections.
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(183)
+        For Each textSlot As Integer In {51, 66, 67, 71}
+            panel.PanelObjects(textSlot).V(0) = ""
+        Next
+        panel.PanelObjects(1).V(0) = "2"
+        panel.PanelObjects(2).V(0) = 5
+        panel.PanelObjects(3).V(0) = "1"
+        panel.PanelObjects(46).V(0) = "0.01"
+        panel.PanelObjects(47).V(0) = "10"
+        panel.PanelObjects(48).V(0) = "0.1"
+        panel.PanelObjects(49).V(0) = "0"
+        panel.PanelObjects(50).V(0) = "100"
+        panel.PanelObjects(54).V(0) = "95"
+        For Each checkBox As Integer In {11, 20, 31, 42, 53, 55, 167}
+            panel.PanelObjects(checkBox).V(0) = 1
+        Next
+
+        Dim procId As Integer = 356
+        Dim newProc As New FitReportWriter2
+        newProc.BuildFitPlots(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("0.874786534395", report)
+        Assert.Contains("0.873928257484", report)
+        Assert.Contains("0.851812741992", report)
+        Assert.Contains("0.6-0.274786534395", report)
+    End Sub
+
+End Class
