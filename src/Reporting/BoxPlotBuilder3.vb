@@ -37,7 +37,7 @@ Namespace Reporting
 
 		Private Sub DrawCharts()
 			DrawEachChart(panelObjs, formType = ZENDEZO.Enums._FormType.BarChartFrm2,
-				Sub(plotIn) BarChartRenderer.ShowPlotEditor(formType, plotKind, plotIn.SPL.NumRows, plotIn, plotCount, plotNames, panelObjs(6).V(0), CInt(panelObjs(7).V(0)), panel))
+				Sub(ByRef plotIn As LegendDrawing.BoxPlotInStructure) BarChartRenderer.ShowPlotEditor(formType, plotKind, plotIn.SPL.NumRows, plotIn, plotCount, plotNames, panelObjs(6).V(0), CInt(panelObjs(7).V(0)), panel))
 		End Sub
 
 		''' <summary>
@@ -45,7 +45,7 @@ Namespace Reporting
 		''' variables as the second factor of one chart when twoFactors, else one chart a variable,
 		''' polling for cancel between them.
 		''' </summary>
-		Friend Shared Sub DrawEachChart(ByVal panelObjs As Reporting2.PanelObjType(), ByVal twoFactors As Boolean, ByVal show As Action(Of LegendDrawing.BoxPlotInStructure))
+		Friend Shared Sub DrawEachChart(ByVal panelObjs As Reporting2.PanelObjType(), ByVal twoFactors As Boolean, ByVal show As ChartStep)
 			Dim table As ChartTable
 			If Not ReadChartTable(panelObjs, 2, table) Then Return
 			If twoFactors Then
@@ -62,6 +62,11 @@ Namespace Reporting
 			End If
 		End Sub
 
+		''' <summary>
+		''' One chart's step; its data go by reference, as Mono's JIT refuses a value argument the
+		''' size of the plot input (InvalidProgramException).
+		''' </summary>
+		Friend Delegate Sub ChartStep(ByRef plotIn As LegendDrawing.BoxPlotInStructure)
 		''' <summary>
 		''' The rows of a chart panel: the value of each variable (1..NumVars) on each shown row
 		''' (1..NumRows), whether it is missing there, the row's name and the variables' names.

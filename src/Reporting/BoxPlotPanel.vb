@@ -34,7 +34,7 @@ Namespace Reporting
 
 		Private Sub DrawCharts()
 			BoxPlotBuilder3.DrawEachChart(panelObjs, formType = ZENDEZO.Enums._FormType.BarChart3DFrm2,
-				Sub(plotIn) BarChart3DBuilder.ShowNotesAndEditor(formType, plotKind, plotIn.SPL.NumRows, plotIn, plotCount, plotNames, panelObjs(6).V(0), CInt(panelObjs(7).V(0)), panel))
+				Sub(ByRef plotIn As LegendDrawing.BoxPlotInStructure) BarChart3DBuilder.ShowNotesAndEditor(formType, plotKind, plotIn.SPL.NumRows, plotIn, plotCount, plotNames, panelObjs(6).V(0), CInt(panelObjs(7).V(0)), panel))
 		End Sub
 	End Class
 End Namespace
