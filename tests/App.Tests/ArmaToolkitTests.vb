@@ -1,6 +1,8 @@
 ''' <summary>
 ''' The forecast procedures fit their autoregressive part through ArmaToolkit: sample autocovariances,
-''' then the Durbin recursion for the coefficients and the innovation variance.
+''' then the Durbin recursion for the coefficients and the innovation variance. The ARIMA procedure
+''' (procedure 34, ProfileCalculator) fits its model by least squares over the series and its
+''' back-forecasts.
 ''' </summary>
 Public Class ArmaToolkitTests
 
@@ -31,6 +33,47 @@ Public Class ArmaToolkitTests
         ArmaToolkit.DurbinRecursion(1, 2.0, autocovariances, innovation, coefficients, errorCode)
         Assert.Equal(1, errorCode)
         Assert.Equal(0.0, coefficients(1))
+    End Sub
+
+    <Fact>
+    Public Sub ArimaFitsTheAutoregressiveCoefficientOnBackForecastSquares()
+        ' AR(1) without a mean on 20 values. The sum of squares is that of the errors
+        ' y(t) - phi y(t - 1) for t = 2 to 20 plus those of the first value and of four
+        ' back-forecasts y(0 - k) = phi^(k + 1) y(1) before it, the last against 0:
+        ' at phi = 0.1 this is 1240.84, and at the fitted 0.9677573 it is 68.65604 (the minimum,
+        ' 68.65567, lies at 0.96816, within the relative tolerance 0.0001 of the search).
+        Dim series() As Double = {5, 7, 6, 8, 9, 7, 6, 8, 10, 9, 8, 7, 9, 11, 10, 8, 9, 10, 12, 11}
+        Dim rows(19, 0) As Double
+        For row As Integer = 0 To 19
+            rows(row, 0) = series(row)
+        Next
+        ProcedureRun.TypeRows(rows)
+        ' The slots panel 34 (ScreenLayouts3) fills and its entry reads: the series, one
+        ' autoregressive term and no other, no differences, no forecasts, at most 50 passes with
+        ' tolerance 0.0001 and step 1, alpha 0.05 and the iteration and estimate sections.
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(120)
+        panel.PanelObjects(1).V(0) = "1"
+        For Each count As Integer In {7, 8, 10, 11, 12, 13, 18}
+            panel.PanelObjects(count).V(0) = "0"
+        Next
+        panel.PanelObjects(5).V(0) = "1"
+        panel.PanelObjects(14).V(0) = "50"
+        panel.PanelObjects(15).V(0) = "0.0001"
+        panel.PanelObjects(16).V(0) = "1"
+        panel.PanelObjects(19).V(0) = "0.05"
+        panel.PanelObjects(20).V(0) = 1
+        panel.PanelObjects(43).V(0) = 1
+
+        Dim procId As Integer = 34
+        Dim newProc As New ProfileCalculator
+        newProc.LoadPanel(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        ' Side by side: pass, sum of squares, step and coefficient, the first and last passes.
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("01240.8410.1", report)
+        Assert.Contains("68.65604", report)
+        Assert.Contains("0.9677573", report)
     End Sub
 
 End Class

@@ -1,7 +1,10 @@
 ''' <summary>
 ''' The Kaplan-Meier procedure (procedure 150, ClusterReportWriter): times and censor codes typed
 ''' into the data window, the procedure window's panel pointing at them, and the report window
-''' listing the product-limit survival and its standard error at each failure time.
+''' listing the product-limit survival and its standard error at each failure time. The life table
+''' (procedure 151, KaplanMeierReport) on the same panel, the censored regression (procedure 103,
+''' CensorSummaryReport) and the event times worked out from dates (procedure 184,
+''' PanelIntervalProcessor).
 ''' </summary>
 Public Class KaplanMeierTests
 
@@ -59,6 +62,109 @@ Public Class KaplanMeierTests
         Assert.Contains("3312", report)
         Assert.Contains("40.30.2387467", report)
         Assert.Contains("50114", report)
+    End Sub
+
+    <Fact>
+    Public Sub LifeTableCountsEnteringFailedAndCensoredInEachInterval()
+        ' Times 1 to 5, time 3 censored, and one interval bound, 2: the interval from 2 on holds
+        ' the 4 subjects still there at 2, of whom 3 fail (2, 4, 5) and 1 is censored (3); time 1
+        ' lies before the first bound.
+        ProcedureRun.TypeRows(New Double(,) {{1, 1}, {2, 1}, {3, 0}, {4, 1}, {5, 1}})
+        ' The slots of panel 150 that the life table reads: time column 1, censor column 2 with
+        ' failure code 1 and censor code 0, no entry time, group or frequency, 95% limits, and the
+        ' interval bounds (slot 11; a list of more than one is split at a separator kept in the
+        ' blank string store).
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(221)
+        panel.PanelObjects(1).V(0) = "1"
+        panel.PanelObjects(2).V(0) = ""
+        panel.PanelObjects(3).V(0) = "2"
+        panel.PanelObjects(4).V(0) = "1"
+        panel.PanelObjects(5).V(0) = "0"
+        panel.PanelObjects(7).V(0) = ""
+        panel.PanelObjects(8).V(0) = ""
+        panel.PanelObjects(84).V(0) = "0.05"
+        panel.PanelObjects(11).V(0) = "2"
+
+        Dim procId As Integer = 151
+        Dim newProc As New KaplanMeierReport
+        newProc.LoadPanelData(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        ' Side by side: the interval's start (its end is blank, as it is the last), entering,
+        ' failed, censored.
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("2431", report)
+    End Sub
+
+    <Fact>
+    Public Sub CensoredRegressionFitsTheExponentialModelByMaximumLikelihood()
+        ' Log time = b0 + b1 x + W, W extreme-value with scale 1 (the exponential model), times 1
+        ' to 5 at x = 3, 1, 2, 5, 4 with time 3 right-censored. The log likelihood sums
+        ' z - exp(z) over failures and -exp(z) over the censored time, z = ln t - b0 - b1 x.
+        ' Maximised (Nelder-Mead, worked apart from the program) at b0 = 1.074153 and
+        ' b1 = 0.0744563, where it is -5.575663; at the least-squares start (0.388362, 0.189712)
+        ' it is -5.866968.
+        ProcedureRun.TypeRows(New Double(,) {{1, 1, 3}, {2, 1, 1}, {3, 2, 2}, {4, 1, 5}, {5, 1, 4}})
+        ' The slots procedure 103's entry reads: time column 1, status column 2 (failure code 1,
+        ' right-censored 2), x column 3, no stress, frequency or interval column, the first
+        ' distribution (exponential on log time), step 1 at most 100 times to a relative change of
+        ' 0.000001, 95% limits and the report sections (59 to 62 and 66; the plots, 63 to 65 and
+        ' 70, stop at a number format kept in the blank string store).
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(340)
+        panel.PanelObjects(1).V(0) = "1"
+        panel.PanelObjects(3).V(0) = "2"
+        panel.PanelObjects(4).V(0) = "3"
+        For Each slot As Integer In {5, 10, 15, 155, 158, 159}
+            panel.PanelObjects(slot).V(0) = ""
+        Next
+        panel.PanelObjects(156).V(0) = "1"
+        panel.PanelObjects(157).V(0) = "2"
+        panel.PanelObjects(152).V(0) = "1"
+        panel.PanelObjects(8).V(0) = "0.05"
+        panel.PanelObjects(12).V(0) = "100"
+        panel.PanelObjects(13).V(0) = "0.000001"
+        For Each section As Integer In {59, 60, 61, 62, 66}
+            panel.PanelObjects(section).V(0) = 1
+        Next
+
+        Dim procId As Integer = 103
+        Dim newProc As New CensorSummaryReport
+        newProc.LoadSettings(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        ' The coefficients with their limits, and the log likelihood.
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("1.074153", report)
+        Assert.Contains("0.07445632", report)
+        Assert.Contains("-5.575663", report)
+    End Sub
+
+    <Fact>
+    Public Sub EventTimesAreTheDaysFromStartToEnd()
+        ' Start days 1 to 5 and end days 3, 5, 4, 9, 6: the times are 2, 3, 1, 5 and 1 days.
+        ProcedureRun.TypeRows(New Double(,) {{1, 3}, {2, 5}, {3, 4}, {4, 9}, {5, 6}})
+        ' The slots procedure 184's entry reads: start column 1, end column 2, no event column,
+        ' days, the time stored (16), in the column given by number (18) as column 5 (21).
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(24)
+        panel.PanelObjects(1).V(0) = "1"
+        panel.PanelObjects(2).V(0) = "2"
+        panel.PanelObjects(3).V(0) = ""
+        panel.PanelObjects(16).V(0) = 1
+        panel.PanelObjects(18).V(0) = 1
+        panel.PanelObjects(21).V(0) = "5"
+        ' Emptied as the procedure window's Run empties it before each run.
+        GlobalSettings.CurrentProcDataStorage.ResetProcDataStorage()
+
+        Dim procId As Integer = 184
+        Dim newProc As New PanelIntervalProcessor
+        newProc.LoadPanelData(procId, panel.PanelObjects, panel)
+
+        ' What Run writes into the data window afterwards: row r of the first stored item.
+        Dim stored As Object(,) = GlobalSettings.CurrentProcDataStorage.StorageData
+        Dim times() As Double = {2, 3, 1, 5, 1}
+        For row As Integer = 1 To 5
+            Assert.Equal(times(row - 1), CDbl(stored(row, 1)))
+        Next
     End Sub
 
 End Class

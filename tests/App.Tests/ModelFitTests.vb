@@ -2,7 +2,11 @@
 ''' The descriptive statistics (procedure 24, PanelLoader2): a column typed into the data window,
 ''' the procedure window's panel pointing at it, and the report window showing the column's count
 ''' of values (a blank cell left out), mean, median, standard deviation, interquartile range,
-''' minimum and maximum, for the whole column and for each group of a break column.
+''' minimum and maximum, for the whole column and for each group of a break column. The same
+''' statistics on the cut-down panel of procedure 186 (ReportBuilder8), the count and percent
+''' tables of an item (procedure 49, PanelTableReport), the data listing (procedure 93,
+''' VariableFormatter) and the area under a response's curve over time (procedure 106,
+''' PlotDataBuilder).
 ''' </summary>
 Public Class ModelFitTests
 
@@ -82,6 +86,100 @@ Public Class ModelFitTests
         ' Each row opens with its group's value, then its cells side by side as above.
         Assert.Contains("13221213", report)
         Assert.Contains("24772.581988897471615410", report)
+    End Sub
+
+    <Fact>
+    Public Sub DescriptivePanelOf186ReportsCountMeanAndStandardDeviation()
+        ' 1 to 5: n 5, mean 3, median 3, standard deviation Sqrt(10 / 4) = 1.58113883.
+        ProcedureRun.TypeRows(New Double(,) {{1}, {2}, {3}, {4}, {5}})
+        ' The slots procedure 186's entry hands on: the variable (1), no group variable (2) and
+        ' the descriptive statistics (15).
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(340)
+        panel.PanelObjects(1).V(0) = "1"
+        panel.PanelObjects(2).V(0) = ""
+        panel.PanelObjects(15).V(0) = 1
+
+        Dim procId As Integer = 186
+        Dim newProc As New ReportBuilder8
+        newProc.BuildReport(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("5331.58113883", report)
+    End Sub
+
+    <Fact>
+    Public Sub ItemCountAndPercentTablesCountEachValue()
+        ' The item holds 1, 2, 2, 3, 2: value 1 once, 2 three times and 3 once, 20%, 60% and 20%.
+        ProcedureRun.TypeRows(New Double(,) {{1}, {2}, {2}, {3}, {2}})
+        ' The slots procedure 49's entry reads: the item (1), no frequency variable (2), zero
+        ' tolerance, and the reliability, count, percent and item sections (6 to 9); the
+        ' correlation and covariance matrices (10, 11) measure their footnotes with a sample text
+        ' kept in the blank string store, whose height is 0.
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(11)
+        panel.PanelObjects(1).V(0) = "1"
+        panel.PanelObjects(2).V(0) = ""
+        panel.PanelObjects(3).V(0) = "0"
+        For section As Integer = 6 To 9
+            panel.PanelObjects(section).V(0) = 1
+        Next
+
+        Dim procId As Integer = 49
+        Dim newProc As New PanelTableReport
+        newProc.BuildReport(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        ' Side by side: the values, their counts, their percents.
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("123", report)
+        Assert.Contains("131", report)
+        Assert.Contains("206020", report)
+    End Sub
+
+    <Fact>
+    Public Sub DataListingShowsEachRowsValue()
+        ProcedureRun.TypeRows(New Double(,) {{10}, {20}, {30}})
+        ' The slots procedure 93's entry reads: the variable (1) and no number format (2).
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(9)
+        panel.PanelObjects(1).V(0) = "1"
+        panel.PanelObjects(2).V(0) = ""
+
+        Dim procId As Integer = 93
+        Dim newProc As New VariableFormatter
+        newProc.LoadPanelData(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        ' Side by side: the row number and its value.
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("110", report)
+        Assert.Contains("220", report)
+        Assert.Contains("330", report)
+    End Sub
+
+    <Fact>
+    Public Sub AreaUnderTheCurveSumsTrapezoidsInTimeOrder()
+        ' Responses 1 to 5 at times 3, 1, 2, 5, 4: in time order 2, 3, 1, 5, 4, so the trapezoids
+        ' give (2 + 3) / 2 + (3 + 1) / 2 + (1 + 5) / 2 + (5 + 4) / 2 = 12; the largest response 5
+        ' is at time 4, and the times run from 1 to 5 over 5 points.
+        ProcedureRun.TypeRows(New Double(,) {{1, 3}, {2, 1}, {3, 2}, {4, 5}, {5, 4}})
+        ' The slots procedure 106's entry reads: the response (1), the time (2), no group (3), a
+        ' zero baseline (4), and the statistics and listing sections (9, 10); no plot (11).
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(19)
+        panel.PanelObjects(1).V(0) = "1"
+        panel.PanelObjects(2).V(0) = "2"
+        panel.PanelObjects(3).V(0) = ""
+        panel.PanelObjects(4).V(0) = "0"
+        panel.PanelObjects(9).V(0) = 1
+        panel.PanelObjects(10).V(0) = 1
+
+        Dim procId As Integer = 106
+        Dim newProc As New PlotDataBuilder
+        newProc.LoadChartData(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        ' Side by side: area, largest response, its time, first and last time, points.
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("1254155", report)
     End Sub
 
 End Class

@@ -2,7 +2,8 @@
 ''' The canonical correlation analysis of two variable lists (procedure 44, FactorAnalysis, as
 ''' PanelFrm dispatches it): a column for each list typed into the data window, the procedure
 ''' window's panel naming them, and the report window showing each canonical pair's correlation,
-''' its eigenvalue, the F test of it and what remains, and Wilks' lambda.
+''' its eigenvalue, the F test of it and what remains, and Wilks' lambda. The K-means clustering
+''' (procedure 8, StatsReport): each cluster's mean and the F test of the clustering.
 ''' </summary>
 Public Class MultivariateTests
 
@@ -71,5 +72,41 @@ Public Class MultivariateTests
         GlobalSettings.IsProbabilityCalculated = False
         Return GlobalSettings.LastOutputForm.TextControl1.Text
     End Function
+
+    <Fact>
+    Public Sub KMeansSplitsTwoSeparateGroupsAndTestsTheSplit()
+        ' 1, 1, 2 and 8, 8, 9 fall into two clusters with means 4/3 = 1.333333 and 25/3 = 8.333333.
+        ' The total sum of squares is 215 - 29^2 / 6 = 74.8333; within each cluster it is
+        ' 1/9 + 1/9 + 4/9 = 0.6667, so 1.3333 within (MS 1.3333 / 4 = 0.3333333) and 73.5 between
+        ' on 1 df: F = 73.5 / 0.3333333 = 220.5. On (1, 4) df, t = Sqrt(220.5) and, with
+        ' x = 220.5 / 224.5, P = 1 - Sqrt(x) * (1 + (1 - x) / 2) = 0.0001198.
+        ProcedureRun.TypeRows(New Double(,) {{1}, {1}, {2}, {8}, {8}, {9}})
+        ' The slots panel 8 (ScreenLayouts) fills and its entry reads: the variable, no label
+        ' column, two to two clusters from two, three random starts of at most 20 passes, seed 7 and
+        ' the report sections 12 to 17.
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(87)
+        panel.PanelObjects(1).V(0) = "1"
+        panel.PanelObjects(2).V(0) = ""
+        panel.PanelObjects(3).V(0) = "2"
+        panel.PanelObjects(4).V(0) = "2"
+        panel.PanelObjects(5).V(0) = "2"
+        panel.PanelObjects(6).V(0) = "3"
+        panel.PanelObjects(7).V(0) = "20"
+        panel.PanelObjects(8).V(0) = "0"
+        panel.PanelObjects(39).V(0) = "7"
+        For section As Integer = 12 To 17
+            panel.PanelObjects(section).V(0) = 1
+        Next
+
+        Dim procId As Integer = 8
+        Dim newProc As New StatsReport
+        newProc.LoadPanelData(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        ' Side by side: the two cluster means; then clusters, df, sums of squares, F and P.
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("1.3333338.333333", report)
+        Assert.Contains("73.50.3333333220.50.000119", report)
+    End Sub
 
 End Class

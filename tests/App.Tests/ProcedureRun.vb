@@ -8,9 +8,9 @@ Friend Module ProcedureRun
 
     ''' <summary>
     ''' What the start sets: the data window's sheets, the message table's size, the precision
-    ''' exponent of the options window and the report font; then the data window with its sheets
-    ''' made and emptied, as a new data file opens, since other tests type into the same window.
-    ''' Gives the data window.
+    ''' exponent of the options window, the report font and the screen's units per inch (by which
+    ''' a report measures its tables); then the data window with its sheets made and emptied, as a
+    ''' new data file opens, since other tests type into the same window. Gives the data window.
     ''' </summary>
     Friend Function StartWithEmptySheet() As ZENDEZO.GrdFrm
         GlobalSettings.FirstRowIndex = 10
@@ -19,6 +19,10 @@ Friend Module ProcedureRun
         GlobalSettings.PlotRatio = 10 ^ GlobalSettings.PlotTop
         GlobalSettings.CurrentTextLine.Font.FontName = System.Drawing.SystemFonts.DefaultFont.Name
         GlobalSettings.CurrentTextLine.Font.Size = 10
+        Using screen As System.Drawing.Graphics = AppHost.Forms.GetPanelForm().CreateGraphics()
+            GlobalSettings.CurrentUserInfo.ScreenTwipsPerInchX = screen.DpiX
+            GlobalSettings.CurrentUserInfo.ScreenTwipsPerInchY = screen.DpiY
+        End Using
         Dim grid As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
         grid.WorkBooks_Init()
         grid.Sheet.ClearRange(0, 0, grid.Sheet.RowCount, grid.Sheet.ColumnCount, True)
@@ -121,6 +125,20 @@ Friend Module ProcedureRun
         GlobalSettings.DefaultPadding.Reset()
         GlobalSettings.TitleAlignment.ResetLines()
         GlobalSettings.PageDimension.FillSymbols()
+    End Sub
+
+    ''' <summary>
+    ''' The data window emptied as the start leaves it, rows(r, c) typed into row r + 1 of column
+    ''' c + 1, and the report windows a run writes to.
+    ''' </summary>
+    Friend Sub TypeRows(ByVal rows(,) As Double)
+        Dim grid As ZENDEZO.GrdFrm = StartWithEmptySheet()
+        For row As Integer = 0 To rows.GetUpperBound(0)
+            For col As Integer = 0 To rows.GetUpperBound(1)
+                grid.Sheet.SetValue(row, col, rows(row, col))
+            Next
+        Next
+        OpenReportWindows()
     End Sub
 
 End Module

@@ -50,4 +50,71 @@ Public Class ProcedureTests
         Assert.Equal(0.067, result.Unequal.TprobUpper, 4)
     End Sub
 
+    <Fact>
+    Public Sub BootstrapOfTwoGroupsReportsObservedValuesAndBiasCorrection()
+        ' Group 1 holds 4 to 8 (mean 6) and group 2 holds 1 to 5 (mean 3), so the observed
+        ' difference is 3. The bias-corrected estimate is twice the observed value less the mean of
+        ' the resamples: 2 * 3 - 2.926 = 3.074.
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.TwoSampleTTestPanel()
+        ' Procedure 12's own slots beside those of procedure 414's panel: seed 7 (39), the
+        ' bootstrap on (102) with 200 samples (105) of one pass each (107) at 95% (110).
+        panel.PanelObjects(39).V(0) = "7"
+        panel.PanelObjects(102).V(0) = 1
+        panel.PanelObjects(105).V(0) = "200"
+        panel.PanelObjects(107).V(0) = "1"
+        panel.PanelObjects(110).V(0) = "95"
+
+        Dim procId As Integer = 12
+        Dim newProc As New BoxPlotBuilder4
+        newProc.LoadPanelData(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        ' The difference's table comes first, then each group's mean.
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("Observed value: 3", report)
+        Assert.Contains("Observed value: 6", report)
+        Assert.Contains("Mean of the bootstrap distribution: 2.926", report)
+        Assert.Contains("Bootstrap bias-corrected estimate: 3.074", report)
+    End Sub
+
+    <Fact>
+    Public Sub TwoSampleTTestFromSummaryStatisticsReportsStandardErrorsAndLimits()
+        ' n 5 and 5, means 6 and 3, standard deviations 2 and 2. Each mean's standard error is
+        ' 2 / Sqrt(5) = 0.894427191; t(0.975, 4) = 2.776445 gives 6 -/+ 2.483328 = 3.516672 and
+        ' 8.483328. Pooled: SE = 2 * Sqrt(1/5 + 1/5) = 1.264911064 on 8 df, t(0.975, 8) =
+        ' 2.306004135, so the difference 3 has limits 3 -/+ 2.916886 = 0.083114 and 5.916886.
+        ProcedureRun.TypeRows(New Double(,) {{0}})
+        ' The slots procedure 16's entry reads: each group's n, mean and standard deviation (no
+        ' standard errors), a zero difference, no equivalence bounds, 95% and the first two tables.
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(44)
+        panel.PanelObjects(1).V(0) = "5"
+        panel.PanelObjects(2).V(0) = "6"
+        panel.PanelObjects(3).V(0) = "2"
+        panel.PanelObjects(4).V(0) = ""
+        panel.PanelObjects(5).V(0) = "5"
+        panel.PanelObjects(6).V(0) = "3"
+        panel.PanelObjects(7).V(0) = "2"
+        panel.PanelObjects(8).V(0) = ""
+        panel.PanelObjects(9).V(0) = "0"
+        panel.PanelObjects(10).V(0) = ""
+        panel.PanelObjects(20).V(0) = "95"
+        panel.PanelObjects(29).V(0) = 1
+        panel.PanelObjects(30).V(0) = 1
+
+        Dim procId As Integer = 16
+        Dim newProc As New ReportBuilder10
+        newProc.Calculate(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        ' Side by side: n, mean, standard deviation, standard error, limits; then df, difference,
+        ' standard error, t quantile and limits.
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("5620.894427190999916", report)
+        Assert.Contains("3.51667200359", report)
+        Assert.Contains("831.264911064067", report)
+        Assert.Contains("2.306004135204", report)
+        Assert.Contains("0.0831098555952", report)
+        Assert.Contains("5.9168901444047", report)
+    End Sub
+
 End Class
