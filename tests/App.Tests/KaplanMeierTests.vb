@@ -157,10 +157,15 @@ Public Class KaplanMeierTests
 
         Dim procId As Integer = 184
         Dim newProc As New PanelIntervalProcessor
-        newProc.LoadPanelData(procId, panel.PanelObjects, panel)
-
-        ' What Run writes into the data window afterwards: row r of the first stored item.
-        Dim stored As Object(,) = GlobalSettings.CurrentProcDataStorage.StorageData
+        Dim stored As Object(,)
+        Try
+            newProc.LoadPanelData(procId, panel.PanelObjects, panel)
+            ' What Run writes into the data window afterwards: row r of the first stored item.
+            stored = GlobalSettings.CurrentProcDataStorage.StorageData
+        Finally
+            ' Emptied again, as Run's cleanup empties it, so a later procedure stores afresh.
+            GlobalSettings.CurrentProcDataStorage.ResetProcDataStorage()
+        End Try
         Dim times() As Double = {2, 3, 1, 5, 1}
         For row As Integer = 1 To 5
             Assert.Equal(times(row - 1), CDbl(stored(row, 1)))
