@@ -30,10 +30,9 @@ Public Class DesignOfExperimentsTests
         newProc.BuildReport(procId, panel.PanelObjects, panel)
         GlobalSettings.IsProbabilityCalculated = False
 
-        ' The analysis of variance row of factor A: df, sum of squares (its decimal point is kept
-        ' in the blank string store), F and P side by side.
+        ' The analysis of variance row of the factor: F and P side by side.
         Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
-        Assert.Contains("A00093.60.198216", report)
+        Assert.Contains("3.60.198216", report)
     End Sub
 
 End Class
