@@ -8,9 +8,9 @@ Friend Module ProcedureRun
 
     ''' <summary>
     ''' What the start sets: the data window's sheets, the message table's size, the precision
-    ''' exponent of the options window and the report font; then the data window with its sheets
-    ''' made and emptied, as a new data file opens, since other tests type into the same window.
-    ''' Gives the data window.
+    ''' exponent of the options window, the report font and the screen's units per inch (by which
+    ''' a report measures its tables); then the data window with its sheets made and emptied, as a
+    ''' new data file opens, since other tests type into the same window. Gives the data window.
     ''' </summary>
     Friend Function StartWithEmptySheet() As ZENDEZO.GrdFrm
         GlobalSettings.FirstRowIndex = 10
@@ -19,6 +19,10 @@ Friend Module ProcedureRun
         GlobalSettings.PlotRatio = 10 ^ GlobalSettings.PlotTop
         GlobalSettings.CurrentTextLine.Font.FontName = System.Drawing.SystemFonts.DefaultFont.Name
         GlobalSettings.CurrentTextLine.Font.Size = 10
+        Using screen As System.Drawing.Graphics = AppHost.Forms.GetPanelForm().CreateGraphics()
+            GlobalSettings.CurrentUserInfo.ScreenTwipsPerInchX = screen.DpiX
+            GlobalSettings.CurrentUserInfo.ScreenTwipsPerInchY = screen.DpiY
+        End Using
         Dim grid As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
         grid.WorkBooks_Init()
         grid.Sheet.ClearRange(0, 0, grid.Sheet.RowCount, grid.Sheet.ColumnCount, True)
