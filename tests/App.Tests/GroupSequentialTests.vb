@@ -166,8 +166,7 @@ Public Class GroupSequentialTests
     ''' <summary>
     ''' A design whose first look holds data (ProcedureRun.FirstLookDesignPanel), the level names
     ''' (327, 328) empty, the margin 0.1 (336) of the designs of proportions and counts. Runs procId's entry
-    ''' as PanelFrm dispatches it, with the screen's units per inch that the start sets (the report
-    ''' measures its headings by them), and gives the report text.
+    ''' as PanelFrm dispatches it, and gives the report text.
     ''' </summary>
     Private Shared Function RunFirstLook(ByVal procId As Integer, ByVal values() As Double, ByVal groups() As Double, ByVal planned1 As String, ByVal planned2 As String, ByVal n As String) As String
         Dim panel As ZENDEZO.PanelFrm = ProcedureRun.FirstLookDesignPanel(values, groups, planned1, planned2, n)
@@ -175,58 +174,47 @@ Public Class GroupSequentialTests
         panel.PanelObjects(328).V(0) = ""
         panel.PanelObjects(336).V(0) = "0.1"
 
-        Dim unitsX As Single = GlobalSettings.CurrentUserInfo.ScreenTwipsPerInchX
-        Dim unitsY As Single = GlobalSettings.CurrentUserInfo.ScreenTwipsPerInchY
-        Using screen As System.Drawing.Graphics = panel.CreateGraphics()
-            GlobalSettings.CurrentUserInfo.ScreenTwipsPerInchX = screen.DpiX
-            GlobalSettings.CurrentUserInfo.ScreenTwipsPerInchY = screen.DpiY
-        End Using
-        Try
-            Select Case procId
-                Case 500
-                    Dim newProc As New ZENDEZO.GSTwoMeans
-                    newProc.BuildGroupSequentialDesign(procId, panel.PanelObjects, panel)
-                Case 505
-                    Dim newProc As New ZENDEZO.GSTwoMeansSM
-                    newProc.BuildGroupSequentialDesign(procId, panel.PanelObjects, panel)
-                Case 508
-                    Dim newProc As New ZENDEZO.GSTwoPropsNI
-                    newProc.LoadDesignData(procId, panel.PanelObjects, panel)
-                Case 509
-                    Dim newProc As New ZENDEZO.GSTwoPropsSM
-                    newProc.BuildDesign(procId, panel.PanelObjects, panel)
-                Case 519
-                    Dim newProc As New ZENDEZO.GSOneMeanZNI
-                    newProc.LoadDesign(procId, panel.PanelObjects, panel)
-                Case 522
-                    Dim newProc As New ZENDEZO.GSOneMeanZSM
-                    newProc.LoadPanelDesign(procId, panel.PanelObjects, panel)
-                Case 525
-                    Dim newProc As New ZENDEZO.GSOneProp
-                    newProc.LoadDesign(procId, panel.PanelObjects, panel)
-                Case 526
-                    Dim newProc As New ZENDEZO.GSOnePropNI
-                    newProc.LoadDesignParameters(procId, panel.PanelObjects, panel)
-                Case 528
-                    Dim newProc As New ZENDEZO.GSTwoPoissons
-                    newProc.BuildStageDesign(procId, panel.PanelObjects, panel)
-                Case 529
-                    Dim newProc As New ZENDEZO.GSTwoPoissonsNI
-                    newProc.ComputeGroupSequentialDesign(procId, panel.PanelObjects, panel)
-                Case 530
-                    Dim newProc As New ZENDEZO.GSTwoPoissonsSM
-                    newProc.BuildGroupSequentialDesign(procId, panel.PanelObjects, panel)
-                Case 531
-                    Dim newProc As New ZENDEZO.GSOnePoisson
-                    newProc.BuildGroupSequentialDesign(procId, panel.PanelObjects, panel)
-                Case 532
-                    Dim newProc As New ZENDEZO.GSOnePoissonNI
-                    newProc.BuildDesignToPanel(procId, panel.PanelObjects, panel)
-            End Select
-        Finally
-            GlobalSettings.CurrentUserInfo.ScreenTwipsPerInchX = unitsX
-            GlobalSettings.CurrentUserInfo.ScreenTwipsPerInchY = unitsY
-        End Try
+        Select Case procId
+            Case 500
+                Dim newProc As New ZENDEZO.GSTwoMeans
+                newProc.BuildGroupSequentialDesign(procId, panel.PanelObjects, panel)
+            Case 505
+                Dim newProc As New ZENDEZO.GSTwoMeansSM
+                newProc.BuildGroupSequentialDesign(procId, panel.PanelObjects, panel)
+            Case 508
+                Dim newProc As New ZENDEZO.GSTwoPropsNI
+                newProc.LoadDesignData(procId, panel.PanelObjects, panel)
+            Case 509
+                Dim newProc As New ZENDEZO.GSTwoPropsSM
+                newProc.BuildDesign(procId, panel.PanelObjects, panel)
+            Case 519
+                Dim newProc As New ZENDEZO.GSOneMeanZNI
+                newProc.LoadDesign(procId, panel.PanelObjects, panel)
+            Case 522
+                Dim newProc As New ZENDEZO.GSOneMeanZSM
+                newProc.LoadPanelDesign(procId, panel.PanelObjects, panel)
+            Case 525
+                Dim newProc As New ZENDEZO.GSOneProp
+                newProc.LoadDesign(procId, panel.PanelObjects, panel)
+            Case 526
+                Dim newProc As New ZENDEZO.GSOnePropNI
+                newProc.LoadDesignParameters(procId, panel.PanelObjects, panel)
+            Case 528
+                Dim newProc As New ZENDEZO.GSTwoPoissons
+                newProc.BuildStageDesign(procId, panel.PanelObjects, panel)
+            Case 529
+                Dim newProc As New ZENDEZO.GSTwoPoissonsNI
+                newProc.ComputeGroupSequentialDesign(procId, panel.PanelObjects, panel)
+            Case 530
+                Dim newProc As New ZENDEZO.GSTwoPoissonsSM
+                newProc.BuildGroupSequentialDesign(procId, panel.PanelObjects, panel)
+            Case 531
+                Dim newProc As New ZENDEZO.GSOnePoisson
+                newProc.BuildGroupSequentialDesign(procId, panel.PanelObjects, panel)
+            Case 532
+                Dim newProc As New ZENDEZO.GSOnePoissonNI
+                newProc.BuildDesignToPanel(procId, panel.PanelObjects, panel)
+        End Select
         GlobalSettings.IsProbabilityCalculated = False
         Return GlobalSettings.LastOutputForm.TextControl1.Text
     End Function

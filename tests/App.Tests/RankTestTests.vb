@@ -18,8 +18,7 @@ Public Class RankTestTests
         ' 5 * 6 / 4 = 7.5 and its standard deviation Sqrt(5 * 6 * 11 / 24) = 3.708099. Of the 32
         ' equally likely sign patterns only W+ = 15 and 14 reach 14: upper 2/32 = 0.0625, lower
         ' 31/32 = 0.96875, both tails 0.125.
-        PrepareStart()
-        TypeColumns({12, 9, 14, 13, 15}, {10, 10, 10, 10, 10})
+        ProcedureRun.TypeColumns({12, 9, 14, 13, 15}, {10, 10, 10, 10, 10})
 
         ' The slots procedure 21's entry reads (PairedPanel), with all three alternatives (158 = 3),
         ' the t-test section (160) and the rank-test section (166) with its exact-probability rows
@@ -59,8 +58,7 @@ Public Class RankTestTests
         ' 2 * (1 - Phi(1.288804)) = 0.197466; with the continuity correction z = 3 / 2.715695 =
         ' 1.104690, both tails 0.269294. The sign test counts 1 value below 0 and 3 above; at
         ' p = 0.5, P(X <= 1) = 5/16 = 0.3125, P(X >= 1) = 15/16 = 0.9375 and both 0.625.
-        PrepareStart()
-        TypeColumns({10, 11, 9, 12, 13}, {10, 10, 10, 10, 10})
+        ProcedureRun.TypeColumns({10, 11, 9, 12, 13}, {10, 10, 10, 10, 10})
 
         ' The two-sided alternative (158 = 0), the sign-test section (93) and the rank-test section
         ' (166) with its exact, normal and corrected rows (30, 31, 32).
@@ -97,8 +95,7 @@ Public Class RankTestTests
         ' t / Sqrt(4 + t^2) * (1 + 2 / (4 + t^2)). For 1.6: 1 - 0.534522 * 1.357143 = 0.274577; for
         ' 0.4: 1 - 0.301511 * 1.454545 = 0.561438. No component is left out, so the residual
         ' distance after none removed is the distance itself.
-        PrepareStart()
-        TypeColumns({1, 2, 3, 4, 5}, Nothing)
+        ProcedureRun.TypeColumns({1, 2, 3, 4, 5})
 
         ' The slots procedure 53's entry reads: variable 1 (1), from the data (2 = 0) as
         ' correlations (37 = 0), no rotation (3 = 0), a fixed number (6 = 0) of 1 component (7),
@@ -124,36 +121,6 @@ Public Class RankTestTests
         Assert.Matches("11\.60\.274576\d*1\.6", report)
         Assert.Matches("20\.40\.561438\d*0\.4", report)
         Assert.Contains("3010", report)
-    End Sub
-
-    ''' <summary>
-    ''' What the start sets: the data window's sheets, the message table's size, the precision
-    ''' exponent of the options window, the report font and the screen's units per inch; and the
-    ''' report windows as AutoReportModule.InitializeOutputFrames makes them, not shown, with the
-    ''' run marked so that RestoreOutputView leaves the window hidden.
-    ''' </summary>
-    Private Shared Sub PrepareStart()
-        GlobalSettings.FirstRowIndex = 10
-        ReDim GlobalSettings.UpdateMessages(1000)
-        GlobalSettings.PlotTop = -12
-        GlobalSettings.PlotRatio = 10 ^ GlobalSettings.PlotTop
-        GlobalSettings.CurrentTextLine.Font.FontName = System.Drawing.SystemFonts.DefaultFont.Name
-        GlobalSettings.CurrentTextLine.Font.Size = 10
-        Using screen As System.Drawing.Graphics = AppHost.Forms.GetPanelForm().CreateGraphics()
-            GlobalSettings.CurrentUserInfo.ScreenTwipsPerInchX = screen.DpiX
-            GlobalSettings.CurrentUserInfo.ScreenTwipsPerInchY = screen.DpiY
-        End Using
-        ProcedureRun.OpenReportWindows()
-    End Sub
-
-    Private Shared Sub TypeColumns(ByVal first() As Double, ByVal second() As Double)
-        Dim grid As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
-        grid.WorkBooks_Init()
-        grid.Sheet.ClearRange(0, 0, grid.Sheet.RowCount, grid.Sheet.ColumnCount, True)
-        For row As Integer = 0 To first.Length - 1
-            grid.Sheet.SetValue(row, 0, first(row))
-            If second IsNot Nothing Then grid.Sheet.SetValue(row, 1, second(row))
-        Next
     End Sub
 
     ''' <summary>
