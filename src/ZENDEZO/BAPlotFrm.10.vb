@@ -268,7 +268,7 @@ Partial Public NotInheritable Class BAPlotFrm
         StartBackgroundRender()
     End Sub
 
-    Private Sub OnOpenFileClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnOpenFileClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_File_Load.Click
         Dim OpenDialog As New OpenFileDialog
 
         With OpenDialog
@@ -298,7 +298,7 @@ Partial Public NotInheritable Class BAPlotFrm
 
     End Sub
 
-    Private Sub OnSaveFileClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnSaveFileClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_File_Save.Click
         Dim SaveDialog As New SaveFileDialog
 
         With SaveDialog

@@ -4,7 +4,7 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class BAPlotFrm
 	Inherits System.Windows.Forms.Form
 
-	Private Sub OnOkClicked(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnOkClicked(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Btn_OK.Click, Menu_File_OK.Click
 		_plotFlag = False
 		' Only OK writes the edited plot back; Cancel leaves InString as it was.
 		_plotInType.InString = _plot.Serialize() ' Save the Options
@@ -12,16 +12,16 @@ Partial Public NotInheritable Class BAPlotFrm
 		Me.Close()
 	End Sub
 
-    Private Sub OnCancelClicked(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OnCancelClicked(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Btn_Cancel.Click, Menu_File_Cancel.Click
         _plotFlag = True
 
         Me.Close()
     End Sub
-    Private Sub OnHelpOneClicked(eventSender As Object, eventArgs As EventArgs)
+    Private Sub OnHelpOneClicked(eventSender As Object, eventArgs As EventArgs) Handles Menu_Help_Plot.Click
         Dim Info As String = StringTable.ReadString(55205)
         HelpLauncher.OpenHelpTopic(Info, 0)
     End Sub
-    Private Sub OnHelpTwoClicked(eventSender As Object, eventArgs As EventArgs)
+    Private Sub OnHelpTwoClicked(eventSender As Object, eventArgs As EventArgs) Handles Menu_Help_CommonComponents.Click
         Dim Info As String = StringTable.ReadString(55222)
         HelpLauncher.OpenHelpTopic(Info, 0)
     End Sub

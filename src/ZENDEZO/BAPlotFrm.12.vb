@@ -226,7 +226,7 @@ Partial Public NotInheritable Class BAPlotFrm
         PlotRenderer3.LoadExtendedButtons(CurrentControl)
     End Sub
 
-    Private Sub OnContextValueChanged(sender As Object, e As EventArgs)
+    Private Sub OnContextValueChanged(sender As Object, e As EventArgs) Handles TMS6_1.Click, TMS6_2.Click, TMS6_3.Click, TMS6_4.Click, TMS6_5.Click, TMS6_6.Click, TMS6_7.Click, TMS6_8.Click, TMS6_9.Click, TMS6_10.Click, TMS6_11.Click
         ' Owner is the ContextMenuStrip holding the item, and SourceControl is the control it was
         ' opened over; the cast throws InvalidCastException unless that control is a
         ' NumericUpDown.
@@ -240,7 +240,7 @@ Partial Public NotInheritable Class BAPlotFrm
     ''' <summary>
     ''' This does the same as OnContextValueChanged, so both menu events set the value.
     ''' </summary>
-    Private Sub OnContextValueSelected(sender As Object, e As EventArgs)
+    Private Sub OnContextValueSelected(sender As Object, e As EventArgs) Handles TSM2_1.Click, TSM2_2.Click, TSM2_3.Click, TSM2_4.Click, TSM2_5.Click, TSM2_6.Click, TSM2_7.Click, TSM2_8.Click, TSM2_9.Click, TSM2_10.Click, TSM2_11.Click
         Dim ParentMenu As ContextMenuStrip = CType(CType(sender, ToolStripMenuItem).Owner, ContextMenuStrip)
         Dim UpDown As NumericUpDown = CType(ParentMenu.SourceControl, NumericUpDown)
         UpDown.Value = CInt(CType(sender, ToolStripMenuItem).Text)

@@ -149,19 +149,19 @@ Partial Public Class BAPlotFrm
         Return handled
     End Function
 
-    Private Sub OnSelectAllClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnSelectAllClick(ByVal sender As Object, ByVal e As EventArgs) Handles Button86.MouseEnter
         Dim toggleButton As Button = GetButton86()
         ChartHelpers.ApplyToggleButtonStyle(True, toggleButton)
         Button87 = CType(toggleButton, ButtonNC)
     End Sub
 
-    Private Sub OnClearAllClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnClearAllClick(ByVal sender As Object, ByVal e As EventArgs) Handles Button86.MouseLeave
         Dim toggleButton As Button = GetButton86()
         ChartHelpers.ApplyToggleButtonStyle(False, toggleButton)
         Button87 = CType(toggleButton, ButtonNC)
     End Sub
 
-    Private Sub OnApplyClick(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub OnApplyClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Button86.MouseDown
         If e.Button = MouseButtons.Left Then
             ' The panel collapses when PlotWidth is 0.
             Dim collapse As Boolean = GlobalSettings.PlotWidth = 0
@@ -178,14 +178,14 @@ Partial Public Class BAPlotFrm
         End If
     End Sub
 
-    Private Sub OnKeyActivate(ByVal sender As Object, ByVal e As KeyEventArgs)
+    Private Sub OnKeyActivate(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Button86.KeyDown
         If e.KeyData = Keys.Space Or e.KeyData = Keys.Return Then
             ' Space or Return reuses the click path through a synthetic left click.
             OnApplyClick(sender, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
         End If
     End Sub
 
-    Private Sub OnContinueClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnContinueClick(ByVal sender As Object, ByVal e As EventArgs) Handles Btn_Detach.Click
         ' The first Continue with PlotHeight 0 only sets it to 1. Later clicks show
         ' MetaDisplayFrm.
         If GlobalSettings.PlotHeight = 0 Then
@@ -202,7 +202,7 @@ Partial Public Class BAPlotFrm
         PrimaryButton.PerformClick()
     End Sub
 
-    Private Sub OnOptionCheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnOptionCheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBox82.CheckedChanged
         ' Changes are ignored until _initialized is set, so setting up the checkbox does not
         ' change the picture.
         If _initialized Then
@@ -213,11 +213,11 @@ Partial Public Class BAPlotFrm
         End If
     End Sub
 
-    Private Sub OnExportClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnExportClick(ByVal sender As Object, ByVal e As EventArgs) Handles Button66.Click
         ResourceParser.LoadTextEntries()
     End Sub
 
-    Private Sub OnGraphicsInitChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnGraphicsInitChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBox74.CheckedChanged
         ' Types 0 and 1 map the checkbox to IsPrinting and type 2 maps it to IsSaved. Any other
         ' type ignores the checkbox.
         Select Case _plotInType.SpInParms.GraphicsInitType

@@ -4,7 +4,7 @@ Namespace ZENDEZO
 Partial Public Class BAPlotFrm
     Inherits System.Windows.Forms.Form
 
-    Private Sub HandleSplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs)
+    Private Sub HandleSplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs) Handles MainSplitContainer.SplitterMoved
 
         ' Moves before initialization are ignored, so layout during setup is neither clamped nor
         ' saved.

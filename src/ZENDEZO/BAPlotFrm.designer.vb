@@ -2844,7 +2844,7 @@ Partial Public NotInheritable Class BAPlotFrm
         Me.PanelCurved85 = New RenlevoControls.PanelCurvedNC()
         Me.PanelSecond = New RenlevoControls.PanelNC()
         Me.PanelThird = New RenlevoControls.PanelNC()
-        Me.PictureBox78 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox78 = New RenlevoControls.PictureBoxNC()
         Me.PictureBox79 = New System.Windows.Forms.PictureBox()
         Me.PrimaryButton = New RenlevoControls.ButtonNC()
         Me.RadioButton1 = New RenlevoControls.RadioButtonNC()
@@ -8063,6 +8063,8 @@ Partial Public NotInheritable Class BAPlotFrm
         Me.menuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File, Me.MenuItem68})
         Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_New, Me.Menu_File_Load, Me.Menu_File_Save, Me.Menu_File_OK, Me.Menu_File_Cancel})
         Me.MenuItem68.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Help_Plot, Me.Menu_Help_CommonComponents})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TMS6_1, Me.TMS6_2, Me.TMS6_3, Me.TMS6_4, Me.TMS6_5, Me.TMS6_6, Me.TMS6_7, Me.TMS6_8, Me.TMS6_9, Me.TMS6_10, Me.TMS6_11})
+        Me.ContextMenuStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TSM2_1, Me.TSM2_2, Me.TSM2_3, Me.TSM2_4, Me.TSM2_5, Me.TSM2_6, Me.TSM2_7, Me.TSM2_8, Me.TSM2_9, Me.TSM2_10, Me.TSM2_11})
         Me.ResumeLayout(False)
 
     End Sub

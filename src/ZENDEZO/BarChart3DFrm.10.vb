@@ -9,7 +9,7 @@ Partial Public NotInheritable Class BarChart3DFrm
     ''' Builds the save dialog from the plot kind and factor count. Plot kinds not listed below keep
     ''' the dialog's default filter and title.
     ''' </summary>
-    Private Sub OnExportClick(ByVal Sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnExportClick(ByVal Sender As Object, ByVal e As System.EventArgs) Handles Menu_File_Save.Click
         Dim dlgSave As New SaveFileDialog()
         Dim MyWriter As System.IO.StreamWriter
         With dlgSave
@@ -41,7 +41,7 @@ Partial Public NotInheritable Class BarChart3DFrm
             End If
         End With
     End Sub
-    Private Sub OnCancelClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnCancelClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_OK.Click, Menu_File_OK.Click
         ' The flag is cleared before Close so anything reacting to the close sees the cancel.
         _dataChanged = False
         ' Writes the chart's current settings back into the box plot input string.
@@ -49,13 +49,13 @@ Partial Public NotInheritable Class BarChart3DFrm
         Me.Close()
     End Sub
 
-    Private Sub OnOkClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnOkClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_Cancel.Click, Menu_File_Cancel.Click
         ' The flag is set before Close so close handlers see the change as accepted.
         _dataChanged = True
         Close()
     End Sub
 
-    Private Sub OnPlotTypeHelpClick(sender As Object, e As EventArgs)
+    Private Sub OnPlotTypeHelpClick(sender As Object, e As EventArgs) Handles Menu_Help_Plot.Click
         Select Case Chart.PlotType
             Case BarChartRenderer.PlotKind.First
                 Call HelpLauncher.OpenHelpTopic(StringTable.ReadString(78473), 0)
@@ -67,7 +67,7 @@ Partial Public NotInheritable Class BarChart3DFrm
         End Select
     End Sub
 
-    Private Sub OnDefaultHelpClick(sender As Object, e As EventArgs)
+    Private Sub OnDefaultHelpClick(sender As Object, e As EventArgs) Handles Menu_Help_CommonComponents.Click
         Call HelpLauncher.OpenHelpTopic(StringTable.ReadString(55222), 0)
     End Sub
 

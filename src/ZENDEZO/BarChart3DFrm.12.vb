@@ -820,8 +820,8 @@ Partial Public NotInheritable Class BarChart3DFrm
     ' value, starts it expanded.
     Dim collapsed As Boolean = GlobalSettings.PlotWidth = 1
     btn = GetActionButton()
-    Dim curvedPanel As Panel = CurvedPanel
-    Dim contentPanel As Panel = ContentPanel
+    Dim curvedPanel As Panel = Me.CurvedPanel
+    Dim contentPanel As Panel = Me.ContentPanel
     Dim container As SplitContainer = GetSplitContainer()
     ' The four controls are passed to TogglePanelCollapse, and each is then stored back through
     ' its setter.

@@ -61,20 +61,20 @@ Namespace ZENDEZO
 
         End Function
 
-        Private Sub OnResetButtonClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnResetButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles ActionButton.MouseLeave
             Dim actionButton As Button = GetActionButton()
             ChartHelpers.ApplyToggleButtonStyle(False, actionButton)
             SetActionButton(CType(actionButton, ButtonNC))
 
         End Sub
 
-        Private Sub OnPreviewMouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
+        Private Sub OnPreviewMouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles ActionButton.MouseDown
 
             If e.Button = MouseButtons.Left Then
                 Dim isUnlocked As Boolean = GlobalSettings.PlotWidth = 0
                 Dim actionButton As Button = GetActionButton()
-                Dim curvedPanel As Panel = CurvedPanel
-                Dim contentPanel As Panel = ContentPanel
+                Dim curvedPanel As Panel = Me.CurvedPanel
+                Dim contentPanel As Panel = Me.ContentPanel
                 Dim splitter As SplitContainer = GetSplitContainer()
                 ChartHelpers.TogglePanelCollapse(isUnlocked, actionButton, curvedPanel, contentPanel, splitter)
                 SetSplitContainer(splitter)
@@ -85,13 +85,13 @@ Namespace ZENDEZO
             End If
         End Sub
 
-        Private Sub OnKeyDownActivate(ByVal sender As Object, ByVal e As KeyEventArgs)
+        Private Sub OnKeyDownActivate(ByVal sender As Object, ByVal e As KeyEventArgs) Handles ActionButton.KeyDown
             If e.KeyData = Keys.Space Or e.KeyData = Keys.Enter Then
                 Call OnPreviewMouseDown(sender, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
             End If
         End Sub
 
-        Private Sub OnOpenMetaDisplayClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnOpenMetaDisplayClick(ByVal sender As Object, ByVal e As EventArgs) Handles Btn_Detach.Click
             GlobalSettings.LegendColumns = 1
             MetaDisplay3DFrm.CurrentView = CType(Chart.Layout3D.Clone, ChartBuilder.Layout3DSettings)
             MetaDisplay3DFrm._formType = FormType
@@ -119,7 +119,7 @@ Namespace ZENDEZO
         End Sub
 
 
-        Private Sub OnChartMouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Private Sub OnChartMouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ChartControl.MouseDown
             If e.Button = System.Windows.Forms.MouseButtons.Left Then
                 UpdateOrientationControls()
             Else
@@ -156,7 +156,7 @@ Namespace ZENDEZO
         End Sub
 
 
-        Private Sub OnGraphicsTypeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub OnGraphicsTypeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
             Select Case BoxPlotData.SPL.GraphicsInitType
                 Case Enums._GraphicsInitType.Base, Enums._GraphicsInitType.Develop
                     GlobalSettings.IsPrinting = CheckBox1.Checked

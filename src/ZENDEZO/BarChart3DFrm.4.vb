@@ -124,9 +124,9 @@ Partial Public NotInheritable Class BarChart3DFrm
 
         ChartHelpers.ApplyChartDock(GlobalSettings.ShowYAxis, ChartControl, False, 0)
 
-        Dim resultPanel As Panel = ResultPanel
-        Dim orangeButton As RenlevoControls.ButtonOrange = OrangeButton
-        Dim viewMenuItem As ToolStripMenuItem = ViewMenuItem
+        Dim resultPanel As Panel = Me.ResultPanel
+        Dim orangeButton As RenlevoControls.ButtonOrange = Me.OrangeButton
+        Dim viewMenuItem As ToolStripMenuItem = Me.ViewMenuItem
         CurveFitting.AddVideoMenuItems(resultPanel, orangeButton, viewMenuItem)
         ViewMenuItem = viewMenuItem
         ClickableOrangeButton = orangeButton
@@ -212,7 +212,7 @@ Partial Public NotInheritable Class BarChart3DFrm
     End Sub
 
 
-    Private Sub HandleSplitterMoved(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.SplitterEventArgs)
+    Private Sub HandleSplitterMoved(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.SplitterEventArgs) Handles SplitContainer1.SplitterMoved
 
         If _eventsWired Then
             ' The splitter may not move past _lastHeight. The distance it ends at becomes

@@ -49,14 +49,14 @@ Namespace ZENDEZO
             End With
         End Sub
 
-        Private Sub CancelClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub CancelClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_OK.Click, Menu_File_OK.Click
             _isDirty = False
             ' Cancel stores the current serialized chart into BoxPlot.InString before closing.
             BoxPlot.InString = Chart.Serialize
             Close()
         End Sub
 
-        Private Sub ConfirmClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub ConfirmClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Cancel.Click, Menu_File_Cancel.Click
             _isDirty = True
             Close()
         End Sub

@@ -304,7 +304,7 @@ Partial Public NotInheritable Class BarChartFrm
 			HandlePanelMouseDown(sender, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
 		End If
 	End Sub
-	Private Sub HandleNextClick(sender As Object, e As EventArgs)
+	Private Sub HandleNextClick(sender As Object, e As EventArgs) Handles Btn_Detach.Click
 		' The first click only sets PlotHeight from 0 to 1, and later clicks show the form. The
 		' log records the value after this change.
 		If GlobalSettings.PlotHeight = 0 Then
@@ -322,7 +322,7 @@ Partial Public NotInheritable Class BarChartFrm
 	'----------------------------------------------------
 
 
-	Private Sub HandleCheckBoxChanged(sender As Object, e As EventArgs)
+	Private Sub HandleCheckBoxChanged(sender As Object, e As EventArgs) Handles ShowLegendCheckBox2.CheckedChanged
 		' This ignores check changes raised while the form is still loading.
 		If _isLoaded Then
 			Dim IsChecked As Boolean = ShowLegendCheckBox2.Checked
@@ -332,11 +332,11 @@ Partial Public NotInheritable Class BarChartFrm
 		End If
 	End Sub
 
-	Private Sub HandleHelpClick(sender As System.Object, e As System.EventArgs)
+	Private Sub HandleHelpClick(sender As System.Object, e As System.EventArgs) Handles SaveButton2.Click
 		ResourceParser.LoadTextEntries()
 	End Sub
 
-	Private Sub HandleGraphicsTypeChanged(sender As Object, e As EventArgs)
+	Private Sub HandleGraphicsTypeChanged(sender As Object, e As EventArgs) Handles ShowLegendCheckBox.CheckedChanged
 
 		' Types 0 and 1 write IsPrinting and type 2 writes IsSaved. Any other type changes
 		' nothing.

@@ -163,7 +163,7 @@ Partial Public NotInheritable Class BarChartFrm
         AppHost.Forms.GetInformationFrm().ShowInformation(CType(BoxPlot.SPL.GraphicsInitType, Enums._GraphicsInitType), Me)
     End Sub
 
-    Private Sub HandleSplitterMoved(sender As Object, e As SplitterEventArgs)
+    Private Sub HandleSplitterMoved(sender As Object, e As SplitterEventArgs) Handles ChartSplitContainer.SplitterMoved
         If _isLoaded Then
             If ChartSplitContainer.SplitterDistance > _splitterDistance Then ChartSplitContainer.SplitterDistance = _splitterDistance
             _savedSplitterDistance = ChartSplitContainer.SplitterDistance

@@ -2250,7 +2250,7 @@ Partial Public NotInheritable Class BarChartFrm
         Me.OptionsPanel = New RenlevoControls.PanelNC()
         Me.MainSplitter = New System.Windows.Forms.SplitContainer()
         Me.ShowLegendCheckBox2 = New RenlevoControls.CheckBoxNC()
-        Me.LogoPictureBox = New System.Windows.Forms.PictureBox()
+        Me.LogoPictureBox = New RenlevoControls.PictureBoxNC()
         Me.MainPanel2 = New RenlevoControls.PanelNC()
         Me.OrangeButton = New RenlevoControls.ButtonOrange()
         Me.FourthMenuItem = New System.Windows.Forms.ToolStripMenuItem()

@@ -30,7 +30,7 @@ Partial Public NotInheritable Class BoxPlotFrm
 #End Region
 
 #Region "Forms.vb"
-    Private Sub ExportPlotData(d As Object, e As EventArgs)
+    Private Sub ExportPlotData(d As Object, e As EventArgs) Handles Menu_File_Save.Click
         Dim sd As New SaveFileDialog
         With sd
             ' The filter and title both change with the factor count, so two-factor plots get
@@ -56,13 +56,13 @@ Partial Public NotInheritable Class BoxPlotFrm
     ''' <summary>
     ''' The caller reads _confirmed after the form closes to tell Cancel from OK.
     ''' </summary>
-    Private Sub OnCancelClick(d As Object, e As EventArgs)
+    Private Sub OnCancelClick(d As Object, e As EventArgs) Handles Btn_OK.Click, Menu_File_OK.Click
         _confirmed = False
         ' Cancel still writes the current serialized settings into InputData before closing.
         InputData.InString = _boxPlot.Serialize
         Me.Close()
     End Sub
-    Private Sub OnOkClick(d As Object, e As EventArgs)
+    Private Sub OnOkClick(d As Object, e As EventArgs) Handles Btn_Cancel.Click, Menu_File_Cancel.Click
         _confirmed = True
         Me.Close()
     End Sub

@@ -2158,9 +2158,9 @@ Namespace ZENDEZO
 			' the expand image, and any other value, including 1, shows the collapse image.
 			Dim isCollapsed As Boolean = Reporting.GlobalSettings.PlotWidth = 1
 			btn = RunButton
-			Dim curvedPanel As Panel = CurvedPanel
-			Dim legendPanel As Panel = LegendPanel
-			Dim contentSplit As SplitContainer = ContentSplit
+			Dim curvedPanel As Panel = Me.CurvedPanel
+			Dim legendPanel As Panel = Me.LegendPanel
+			Dim contentSplit As SplitContainer = Me.ContentSplit
 			Reporting.ChartHelpers.TogglePanelCollapse(isCollapsed, btn, curvedPanel, legendPanel, contentSplit)
 			ContentSplit = contentSplit
 			LegendPanel = DirectCast(legendPanel, PanelNC)

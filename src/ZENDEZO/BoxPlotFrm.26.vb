@@ -148,7 +148,7 @@ Partial Public Class BoxPlotFrm
 
     End Sub
 
-    Private Sub OnNextClick(sender As Object, e As EventArgs)
+    Private Sub OnNextClick(sender As Object, e As EventArgs) Handles Btn_Detach.Click
 
         Dim mycount As Integer = Reporting.GlobalSettings.PlotHeight
         ' A PlotHeight of 0 is raised to 1 and the meta display form is not shown. The setting is
@@ -184,7 +184,7 @@ Partial Public Class BoxPlotFrm
 
     End Sub
 
-    Private Sub OnCheckBoxChanged(sender As Object, e As EventArgs)
+    Private Sub OnCheckBoxChanged(sender As Object, e As EventArgs) Handles ShowGridCheckBox.CheckedChanged
 
         ' Check box changes are ignored until _isReady is True.
         If _isReady = True Then
@@ -193,11 +193,11 @@ Partial Public Class BoxPlotFrm
 
     End Sub
 
-    Private Sub ShowHelp(sender As Object, e As EventArgs)
+    Private Sub ShowHelp(sender As Object, e As EventArgs) Handles ButtonControl3.Click
         Reporting.ResourceParser.LoadTextEntries()
     End Sub
 
-    Private Sub SaveCheckBoxSettings(sender As Object, e As EventArgs)
+    Private Sub SaveCheckBoxSettings(sender As Object, e As EventArgs) Handles CheckBoxControl2.CheckedChanged
 
         With InputData.SPL
             ' Box2D and Bar store to IsPrinting, and Bar3D stores to IsSaved. Other shapes store

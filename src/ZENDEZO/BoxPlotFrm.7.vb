@@ -180,7 +180,7 @@ Partial Public NotInheritable Class BoxPlotFrm
         ChartHelpers.UpdateSplitFixedPanel(ContentSplit)
     End Sub
 
-    Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs)
+    Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs) Handles ContentSplitter.SplitterMoved
 
 
         If _isReady Then

@@ -216,7 +216,7 @@ Partial Public NotInheritable Class BoxPlotFrm
 #End Region
 
 #Region " Update Button Processing"
-   Private Sub OnRedrawClick(ByVal sender As Object, ByVal e As System.EventArgs)
+   Private Sub OnRedrawClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_File_New.Click
       ' Pending messages are processed before the wait cursor is shown and the rebuild starts.
       System.Windows.Forms.Application.DoEvents()
       Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -235,7 +235,7 @@ Partial Public NotInheritable Class BoxPlotFrm
 #End Region
 
 #Region " Open Template "
-   Private Sub OnOpenFileClick(ByVal sender As Object, ByVal e As System.EventArgs)
+   Private Sub OnOpenFileClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_File_Load.Click
       Dim dlg As New System.Windows.Forms.OpenFileDialog()
 
       With dlg

@@ -252,21 +252,21 @@ Namespace ZENDEZO
                 End If
             End With
         End Sub
-        Private Sub OnOkClicked(ByVal d As Object, ByVal e As System.EventArgs)
+        Private Sub OnOkClicked(ByVal d As Object, ByVal e As System.EventArgs) Handles Btn_OK.Click, Menu_File_OK.Click
             ' OK sets _isInteractive to False and writes the settings back to InString. Cancel
             ' sets it to True and leaves InString as it was.
             _isInteractive = False
             _plotInput.InString = _scatterPlot.SerializeBasic()
             Me.Close()
         End Sub
-        Private Sub OnCancelClicked(ByVal d As Object, ByVal e As System.EventArgs)
+        Private Sub OnCancelClicked(ByVal d As Object, ByVal e As System.EventArgs) Handles Btn_Cancel.Click, Menu_File_Cancel.Click
             _isInteractive = True
             Me.Close()
         End Sub
         Private Sub OnFirstHelpClicked(ByVal d As Object, ByVal e As System.EventArgs) Handles Menu_Help_Plot.Click
             Reporting.HelpLauncher.OpenHelpTopic("&Connected_Line_Fill", 0)
         End Sub
-        Private Sub OnSecondHelpClicked(ByVal d As Object, ByVal e As System.EventArgs)
+        Private Sub OnSecondHelpClicked(ByVal d As Object, ByVal e As System.EventArgs) Handles Menu_Help_CommonComponents.Click
             Reporting.HelpLauncher.OpenHelpTopic("&Regression_Fill", 0)
         End Sub
         Private Sub OnSplitButtonClicked(ByVal d As Object, ByVal e As System.EventArgs)

@@ -67,7 +67,7 @@ Partial Public NotInheritable Class CFPlotFrm
         PlotRenderer3.LoadExtendedButtons(TPB)
     End Sub
 
-    Private Sub SetNumericFromMenu(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SetNumericFromMenu(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TMS6_1.Click, TMS6_2.Click, TMS6_3.Click, TMS6_4.Click, TMS6_5.Click, TMS6_6.Click, TMS6_7.Click, TMS6_8.Click, TMS6_9.Click, TMS6_10.Click, TMS6_11.Click
         Dim mnu As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
         Dim Picker As ContextMenuStrip = CType(mnu.Owner, ContextMenuStrip)
         ' SourceControl is the control that opened the menu, so one menu can serve several
@@ -79,7 +79,7 @@ Partial Public NotInheritable Class CFPlotFrm
         UD.Value = CInt(mnu.Text)
     End Sub
 
-    Private Sub SetNumericFromMenuItem(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SetNumericFromMenuItem(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSM2_1.Click, TSM2_2.Click, TSM2_3.Click, TSM2_4.Click, TSM2_5.Click, TSM2_6.Click, TSM2_7.Click, TSM2_8.Click, TSM2_9.Click, TSM2_10.Click, TSM2_11.Click
         Dim mnu As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
         Dim Picker As ContextMenuStrip = CType(mnu.Owner, ContextMenuStrip)
         Dim UD As NumericUpDown = CType(Picker.SourceControl, NumericUpDown)

@@ -18,7 +18,7 @@ Partial Public Class CFPlotFrm
 
 #Region "'Window and Form Procedures'"
 
-    Private Sub PlotDoWork(ByVal d As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub PlotDoWork(ByVal d As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles PlotWorker.DoWork
         ' The worker renders from clones of both arguments, so the form can change its own copies
         ' while the render runs.
         Dim arg1 As LegendStructures.ScatterPlotType = CType(e.Argument(0), LegendStructures.ScatterPlotType).Clone
@@ -28,7 +28,7 @@ Partial Public Class CFPlotFrm
     End Sub
 
 
-    Private Sub PlotWorkCompleted(ByVal d As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub PlotWorkCompleted(ByVal d As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles PlotWorker.RunWorkerCompleted
         If Not e.Cancelled Then
 
             If _initialized Then

@@ -267,16 +267,16 @@ Partial Public NotInheritable Class CFPlotFrm
     Private Sub OnDefaultButtonClick(sender As Object, e As EventArgs)
         ActionButton3.PerformClick()
     End Sub
-    Private Sub OnCheckChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnCheckChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles OptionCheckBox4.CheckedChanged
         ' Ignores check changes made before the form has finished initializing.
         If _initialized Then
             ChartHelpers.ApplyPictureDisplayMode(OptionCheckBox4.Checked, ImageBox1, 0)
         End If
     End Sub
-    Private Sub OnHelpClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnHelpClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonNC1.Click
         ResourceParser.LoadTextEntries()
     End Sub
-    Private Sub OnGraphicsTypeChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnGraphicsTypeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckCancelInteractive.CheckedChanged
         ' Types 0 and 1 set the printing flag and type 2 the saved flag; any other type changes
         ' neither.
         Select Case _plotInput.ScatterParms.GraphicsInitType

@@ -154,7 +154,7 @@ Partial Public NotInheritable Class CFPlotFrm
         InformationFrm.ShowInformation(SPT, Me)
 	End Sub
 
-    Private Sub HandleSplitterMoved(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.SplitterEventArgs)
+    Private Sub HandleSplitterMoved(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.SplitterEventArgs) Handles MainSplitter.SplitterMoved
         ' Splitter moves raised during the first load are ignored, because
         ' _initialSplitterDistance is still 0 until the layout block has run.
         If _initialized Then

@@ -275,7 +275,7 @@ Partial Public NotInheritable Class ContourPlotFrm
     '------------------------------------------------------------
     ' Preferences and Color Section
     '------------------------------------------------------------
-    Private Sub OnOpenFileClick(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub OnOpenFileClick(ByVal d As Object, ByVal e As System.EventArgs) Handles Menu_File_Load.Click
 
         Dim newOpenFile As New System.Windows.Forms.OpenFileDialog()
 
@@ -316,7 +316,7 @@ Partial Public NotInheritable Class ContourPlotFrm
     ' Abstract: Opens a StreamWriter object to save the preferences to
     '           disk.
     '-------------------------------------------------------------------------------
-    Private Sub OnSaveFileClick(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub OnSaveFileClick(ByVal d As Object, ByVal e As System.EventArgs) Handles Menu_File_Save.Click
 
         Dim newSaveFile As New System.Windows.Forms.SaveFileDialog()
         Dim myStream As StreamWriter
@@ -343,7 +343,7 @@ Partial Public NotInheritable Class ContourPlotFrm
     End Sub
 
 
-    Private Sub OnOkClick(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub OnOkClick(ByVal d As Object, ByVal e As System.EventArgs) Handles Btn_OK.Click, Menu_File_OK.Click
 
         ' Cancelled and InString are set before Close so the caller can read them once the dialog
         ' returns. Cancel leaves InString unchanged.
@@ -354,14 +354,14 @@ Partial Public NotInheritable Class ContourPlotFrm
     End Sub
 
 
-    Private Sub OnCancelClick(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub OnCancelClick(ByVal d As Object, ByVal e As System.EventArgs) Handles Btn_Cancel.Click, Menu_File_Cancel.Click
 
         Cancelled = True
         Close()
 
     End Sub
 
-    Private Sub OnHelpClick(ByVal d As Object, ByVal e As System.EventArgs)
+    Private Sub OnHelpClick(ByVal d As Object, ByVal e As System.EventArgs) Handles Menu_Help_Plot.Click
         ' The help topic key comes from the string table, not from a literal.
         Dim HelpString As String = Reporting.StringTable.ReadString(138258)
         Reporting.HelpLauncher.OpenHelpTopic(HelpString, 0)

@@ -8,7 +8,7 @@ Partial Public NotInheritable Class ContourPlotFrm
 
 #Region " Routines "
 
-    Private Sub OnZSliceChanged(ByVal Sender As Object, ByVal e As EventArgs)
+    Private Sub OnZSliceChanged(ByVal Sender As Object, ByVal e As EventArgs) Handles RadioButton22.CheckedChanged, RadioButton21.CheckedChanged
 
         ' Events raised while the form is still being set up change nothing and start no plot.
         If _initialized Then
@@ -34,7 +34,7 @@ Partial Public NotInheritable Class ContourPlotFrm
 
     End Sub
 
-    Private Sub OnGradientRangeChanged(ByVal Sender As Object, ByVal e As EventArgs)
+    Private Sub OnGradientRangeChanged(ByVal Sender As Object, ByVal e As EventArgs) Handles RadioButtonNCSlot44.CheckedChanged, RadioButtonNCSlot42.CheckedChanged, RadioButtonNCSlot38.CheckedChanged
         If _initialized Then
 
             With CType(Sender, System.Windows.Forms.RadioButton)
@@ -58,7 +58,7 @@ Partial Public NotInheritable Class ContourPlotFrm
 
     End Sub
 
-    Private Sub OnLabelTypeChanged(ByVal Sender As Object, ByVal e As EventArgs)
+    Private Sub OnLabelTypeChanged(ByVal Sender As Object, ByVal e As EventArgs) Handles RadioButtonNCSlot58.CheckedChanged, RadioButtonNCSlot56.CheckedChanged
 
         If _initialized Then
 

@@ -161,21 +161,21 @@ Partial Public NotInheritable Class ContourPlotFrm
         Return rVal
     End Function
 
-    Private Sub OnEnableAllClick(d As Object, e As EventArgs)
+    Private Sub OnEnableAllClick(d As Object, e As EventArgs) Handles helpButton.MouseEnter
         Dim focus As Boolean = True
         Dim helpButton As Button = Me.GetHelpButton()
         Reporting.ChartHelpers.ApplyToggleButtonStyle(focus, helpButton)
         Me.SetHelpButton(CType(helpButton, ButtonNC))
     End Sub
 
-    Private Sub OnDisableAllClick(d As Object, e As EventArgs)
+    Private Sub OnDisableAllClick(d As Object, e As EventArgs) Handles helpButton.MouseLeave
         Dim focus As Boolean = False
         Dim helpButton As Button = Me.GetHelpButton()
         Reporting.ChartHelpers.ApplyToggleButtonStyle(focus, helpButton)
         Me.SetHelpButton(CType(helpButton, ButtonNC))
     End Sub
 
-    Private Sub OnRefreshMouseDown(d As Object, e As MouseEventArgs)
+    Private Sub OnRefreshMouseDown(d As Object, e As MouseEventArgs) Handles helpButton.MouseDown
         If e.Button = MouseButtons.Left Then
             ' PlotWidth = 0 is passed to TogglePanelCollapse as its flag.
             Dim b As Boolean = Reporting.GlobalSettings.PlotWidth = 0
@@ -191,14 +191,14 @@ Partial Public NotInheritable Class ContourPlotFrm
         End If
     End Sub
 
-    Private Sub OnKeyDownActivate(d As Object, e As KeyEventArgs)
+    Private Sub OnKeyDownActivate(d As Object, e As KeyEventArgs) Handles helpButton.KeyDown
         ' KeyData includes modifiers, so Shift+Enter or Ctrl+Space do not match.
         If e.KeyData = Keys.Space Or e.KeyData = Keys.Enter Then
             Call Me.OnRefreshMouseDown(d, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
         End If
     End Sub
 
-    Private Sub OnHelpClick2(d As Object, e As EventArgs)
+    Private Sub OnHelpClick2(d As Object, e As EventArgs) Handles Btn_Detach.Click
         Dim i As Integer = Reporting.GlobalSettings.PlotHeight
         ' The first click while PlotHeight is 0 only sets it to 1 and shows no form. Later clicks
         ' show the help display.
@@ -222,7 +222,7 @@ Partial Public NotInheritable Class ContourPlotFrm
         but.PerformClick()
     End Sub
 
-    Private Sub OnCheckBoxChanged(d As Object, e As EventArgs)
+    Private Sub OnCheckBoxChanged(d As Object, e As EventArgs) Handles ContoursCheckBox.CheckedChanged
         ' Changes raised before _initialized is True leave the preview untouched.
         If _initialized Then
             Dim newVal As Boolean = CType(Me.ContoursCheckBox, CheckBox).Checked
@@ -232,18 +232,18 @@ Partial Public NotInheritable Class ContourPlotFrm
         End If
     End Sub
 
-    Private Sub OnResetClick(d As Object, e As EventArgs)
+    Private Sub OnResetClick(d As Object, e As EventArgs) Handles Button34.Click
         Reporting.ResourceParser.LoadTextEntries()
     End Sub
 
-    Private Sub OnGraphicsInitTypeChanged(d As Object, e As EventArgs)
+    Private Sub OnGraphicsInitTypeChanged(d As Object, e As EventArgs) Handles Check_CancelInteractive.CheckedChanged
         ' The checkbox is written to IsPrinting or IsSaved depending on the init type. Any other
         ' GraphicsInitType stores nothing.
         Select Case PlotInput.SPL.GraphicsInitType
             Case Enums._GraphicsInitType.None, Enums._GraphicsInitType.PanelFrmNoData
-                Reporting.GlobalSettings.IsPrinting = CType(Me.CheckCancelInteractive, CheckBox).Checked
+                Reporting.GlobalSettings.IsPrinting = CType(Me.Check_CancelInteractive, CheckBox).Checked
             Case Enums._GraphicsInitType.PanelFrmData
-                Reporting.GlobalSettings.IsSaved = CType(Me.CheckCancelInteractive, CheckBox).Checked
+                Reporting.GlobalSettings.IsSaved = CType(Me.Check_CancelInteractive, CheckBox).Checked
         End Select
     End Sub
 

@@ -221,7 +221,7 @@ Partial Public NotInheritable Class ContourPlotFrm
     ''' Caps the main splitter at the distance set on first load. The panel can shrink but never
     ''' grow past that width. The clamped value becomes the one restored on Resize.
     ''' </summary>
-    Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs)
+    Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs) Handles MainSplitter.SplitterMoved
 
         If Not _initialized Then Exit Sub
 

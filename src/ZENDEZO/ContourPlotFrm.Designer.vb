@@ -2390,7 +2390,7 @@ Partial Class ContourPlotFrm
         Me.AxisPanel = New RenlevoControls.PanelNC()
         Me.MainSplitContainer = New System.Windows.Forms.SplitContainer()
         Me.ContoursCheckBox = New RenlevoControls.CheckBoxNC()
-        Me.PreviewPictureBox = New System.Windows.Forms.PictureBox()
+        Me.PreviewPictureBox = New RenlevoControls.PictureBoxNC()
         Me.ContentPanel = New RenlevoControls.PanelNC()
         Me.SecondaryMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HeadingLineFour = New RenlevoControls.HeadingLine()

@@ -254,7 +254,7 @@ Partial Public NotInheritable Class DblDendroFrm
 	End Sub
 	
 	
-	Private Sub OpenFileClick(ByVal d As Object, ByVal e As System.EventArgs)
+	Private Sub OpenFileClick(ByVal d As Object, ByVal e As System.EventArgs) Handles Menu_File_Load.Click
 		Dim myStream As IO.StreamReader
 		Dim Fil1 As System.Windows.Forms.OpenFileDialog = New System.Windows.Forms.OpenFileDialog()
 		Dim sInput As String
@@ -282,7 +282,7 @@ Partial Public NotInheritable Class DblDendroFrm
 		
 	End Sub
 	
-	Private Sub SaveFileClick(ByVal d As Object, ByVal e As System.EventArgs)
+	Private Sub SaveFileClick(ByVal d As Object, ByVal e As System.EventArgs) Handles Menu_File_Save.Click
 		Dim FilW As New System.Windows.Forms.SaveFileDialog
 		Dim wStream As IO.StreamWriter
 		
@@ -306,7 +306,7 @@ Partial Public NotInheritable Class DblDendroFrm
 		
 	End Sub
 	
-	Private Sub OkClick(ByVal d As Object, ByVal e As System.EventArgs)
+	Private Sub OkClick(ByVal d As Object, ByVal e As System.EventArgs) Handles Btn_OK.Click, Menu_File_OK.Click
 		' OK clears _isInitialized2 and Cancel sets it, so the caller can tell the two apart. Only
 		' OK writes the settings to DendroInput.InString.
 		_isInitialized2 = False
@@ -315,7 +315,7 @@ Partial Public NotInheritable Class DblDendroFrm
 		
 	End Sub
 	
-	Private Sub CancelClick(ByVal d As Object, ByVal e As System.EventArgs)
+	Private Sub CancelClick(ByVal d As Object, ByVal e As System.EventArgs) Handles Btn_Cancel.Click, Menu_File_Cancel.Click
 		_isInitialized2 = True
 		Me.Close()
 		

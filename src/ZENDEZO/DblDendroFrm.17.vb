@@ -48,7 +48,7 @@ Partial Public NotInheritable Class DblDendroFrm
 		Call PlotRenderer3.LoadExtendedButtons(button)
 	End Sub
 
-	Private Sub OnPreviewCheckChanged(sender As Object, e As EventArgs)
+	Private Sub OnPreviewCheckChanged(sender As Object, e As EventArgs) Handles OptionCheckBox.CheckedChanged
 		' Skipped until initialization ends, so check changes made while the form is filled do not
 		' touch the preview.
 		If _isInitialized Then
@@ -160,7 +160,7 @@ Partial Public NotInheritable Class DblDendroFrm
 		End If
 	End Sub
 
-	Private Sub OnPresetMenuClick(sender As Object, e As EventArgs)
+	Private Sub OnPresetMenuClick(sender As Object, e As EventArgs) Handles TMS6_1.Click, TMS6_2.Click, TMS6_3.Click, TMS6_4.Click, TMS6_5.Click, TMS6_6.Click, TMS6_7.Click, TMS6_8.Click, TMS6_9.Click, TMS6_10.Click, TMS6_11.Click
 		Dim menu As ContextMenuStrip
 		Dim item As ToolStripMenuItem
 		Dim upDown As NumericUpDown
@@ -172,7 +172,7 @@ Partial Public NotInheritable Class DblDendroFrm
 		upDown.Value = CInt(item.Text)
 	End Sub
 
-	Private Sub OnPresetMenuItemClick(sender As Object, e As EventArgs)
+	Private Sub OnPresetMenuItemClick(sender As Object, e As EventArgs) Handles TSM2_1.Click, TSM2_2.Click, TSM2_3.Click, TSM2_4.Click, TSM2_5.Click, TSM2_6.Click, TSM2_7.Click, TSM2_8.Click, TSM2_9.Click, TSM2_10.Click, TSM2_11.Click
 		Dim menu As ContextMenuStrip
 		Dim item As ToolStripMenuItem
 		Dim upDown As NumericUpDown

@@ -107,7 +107,7 @@ Partial Public NotInheritable Class DblDendroFrm
 
 	End Sub
 
-	Private Sub OnLabelTypeChanged(sender As Object, e As EventArgs)
+	Private Sub OnLabelTypeChanged(sender As Object, e As EventArgs) Handles Radio_GradientLegendLabelAuto.CheckedChanged, RadioButtonNc37.CheckedChanged, RadioButtonNc44.CheckedChanged
 		' Ignored until initialization so setting defaults does not start redraws.
 		If _isInitialized Then
 			' CheckedChanged also fires for the radio button being unchecked. Only the newly

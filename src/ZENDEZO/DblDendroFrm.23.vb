@@ -168,7 +168,7 @@ Partial Public Class DblDendroFrm
     End If
   End Sub
 
-  Private Sub OnSplitterMoved(sender As Object, e As SplitterEventArgs)
+  Private Sub OnSplitterMoved(sender As Object, e As SplitterEventArgs) Handles MainSplitter.SplitterMoved
     If _isInitialized Then
       ' After initialization the stored distance is an upper limit. With 250 stored, a drag to 300
       ' is pulled back to 250, while 200 stays.
@@ -195,7 +195,7 @@ Partial Public Class DblDendroFrm
 
 #End Region
 
-  Private Sub SaveCheckboxState(sender As Object, e As EventArgs)
+  Private Sub SaveCheckboxState(sender As Object, e As EventArgs) Handles CheckBoxNc16.CheckedChanged
     ' Types 0 and 1 store the check box in IsPrinting, and type 2 in IsSaved. Other values store
     ' it nowhere.
     Select Case DendroInput.SPL.GraphicsInitType

@@ -235,7 +235,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 
 	End Sub
 
-	Private Sub OnRedrawClick(ByVal d As Object, ByVal e As System.EventArgs)
+	Private Sub OnRedrawClick(ByVal d As Object, ByVal e As System.EventArgs) Handles Menu_File_New.Click
 
 		' Pending window messages are processed before the wait cursor is shown and the defaults
 		' are rebuilt.
@@ -257,7 +257,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 	End Sub
 
 
-	Private Sub OnOpenDataClick(ByVal d As Object, ByVal e As System.EventArgs)
+	Private Sub OnOpenDataClick(ByVal d As Object, ByVal e As System.EventArgs) Handles Menu_File_Load.Click
 		Dim FD As New OpenFileDialog
 		Dim sr As StreamReader
 		Dim s As String

@@ -48,7 +48,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 
   End Sub
 
-  Private Sub OnOkClick(sender As Object, e As System.EventArgs)
+  Private Sub OnOkClick(sender As Object, e As System.EventArgs) Handles Btn_OK.Click, Menu_File_OK.Click
 
     _flagA = False
 
@@ -59,7 +59,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 
   End Sub
 
-  Private Sub OnCancelClick(sender As Object, e As System.EventArgs)
+  Private Sub OnCancelClick(sender As Object, e As System.EventArgs) Handles Btn_Cancel.Click, Menu_File_Cancel.Click
 
     _flagA = True
     Me.Close()

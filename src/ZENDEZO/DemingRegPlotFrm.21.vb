@@ -218,7 +218,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
         End If
     End Sub
 
-    Private Sub OnHelpClick2(sender As Object, e As System.EventArgs)
+    Private Sub OnHelpClick2(sender As Object, e As System.EventArgs) Handles Btn_Detach.Click
         Select Case GlobalSettings.PlotHeight
             ' When PlotHeight is 0, the first click sets it to 1 without showing MetaDisplayFrm.
             ' The display call and UpdatePlot run in both cases.
@@ -239,7 +239,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 
 #Region "Check Boxes"
 
-    Private Sub OnPictureCheckChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub OnPictureCheckChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox112.CheckedChanged
         If _eventsEnabled Then
             Dim IsChecked As Boolean = CheckBox112.Checked
             Dim PBox As PictureBox = PictureBox1
@@ -253,14 +253,14 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 
 #Region "Graph replicate"
 
-    Private Sub OnOpenDialog(sender As Object, e As EventArgs)
+    Private Sub OnOpenDialog(sender As Object, e As EventArgs) Handles Button3.Click
         ResourceParser.LoadTextEntries()
     End Sub
 #End Region
 
 #Region "Graphic Attributes"
 
-    Private Sub OnGraphicsInitTypeChanged(sender As Object, e As EventArgs)
+    Private Sub OnGraphicsInitTypeChanged(sender As Object, e As EventArgs) Handles CheckBox4.CheckedChanged
         With _plotInput.SPL
             Select Case .GraphicsInitType
                 ' Init types 0 and 1 store the check box in IsPrinting, type 2 stores it in

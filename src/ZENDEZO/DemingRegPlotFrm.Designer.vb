@@ -2689,7 +2689,7 @@ Partial Class DemingRegPlotFrm
         Me.PanelNC5A = New RenlevoControls.PanelNC()
         Me.PanelNC6A = New RenlevoControls.PanelNC()
         Me.PanelNC7A = New RenlevoControls.PanelNC()
-        Me.PictureBox1 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox1 = New RenlevoControls.PictureBoxNC()
         Me.PictureBox2 = New System.Windows.Forms.PictureBox()
         Me.PLLineCheck = New RenlevoControls.CheckBoxNC()
         Me.PrecisionSpinBox = New RenlevoControls.SpinBoxNC()

@@ -390,7 +390,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 
 #Region "              MainSplitter Region"
 
-  Private Sub OnSplitterMoved(sender As Object, e As SplitterEventArgs)
+  Private Sub OnSplitterMoved(sender As Object, e As SplitterEventArgs) Handles MainSplitter.SplitterMoved
 
     ' Moves raised while load sets the splitter distances are ignored, so they are neither clamped
     ' nor saved.

@@ -128,7 +128,7 @@ Partial Public NotInheritable Class DendroFrm
     Private Sub OnFormLoad()
     End Sub
 
-    Private Sub OnRecalculateClick(sender As Object, e As EventArgs)
+    Private Sub OnRecalculateClick(sender As Object, e As EventArgs) Handles Menu_File_New.Click
         ' Pending messages are handled before the wait cursor is shown.
         Application.DoEvents()
         Cursor.Current = Cursors.WaitCursor
@@ -146,7 +146,7 @@ Partial Public NotInheritable Class DendroFrm
         Call RunAnalysis()
     End Sub
 
-    Private Sub OnOpenFileClick(sender As Object, e As EventArgs)
+    Private Sub OnOpenFileClick(sender As Object, e As EventArgs) Handles Menu_File_Load.Click
 
         Dim OFD As New OpenFileDialog()
         Dim TextFileReader As StreamReader
@@ -179,7 +179,7 @@ Partial Public NotInheritable Class DendroFrm
         End With
     End Sub
 
-    Private Sub OnSaveFileClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveFileClick(sender As Object, e As EventArgs) Handles Menu_File_Save.Click
 
         Dim OFD As New SaveFileDialog()
         Dim TextFileReader As StreamWriter
@@ -205,7 +205,7 @@ Partial Public NotInheritable Class DendroFrm
         End With
     End Sub
 
-    Private Sub OnOkClick(sender As Object, e As EventArgs)
+    Private Sub OnOkClick(sender As Object, e As EventArgs) Handles Btn_OK.Click, Menu_File_OK.Click
         ' OK clears IsDirty and Cancel sets it; only OK writes the serialized settings to
         ' DendroInput.InString for the caller.
         IsDirty = False
@@ -215,17 +215,17 @@ Partial Public NotInheritable Class DendroFrm
 
     End Sub
 
-    Private Sub OnCancelClick(sender As Object, e As EventArgs)
+    Private Sub OnCancelClick(sender As Object, e As EventArgs) Handles Btn_Cancel.Click, Menu_File_Cancel.Click
         IsDirty = True
         Me.Close()
     End Sub
 
-    Private Sub OnOpenHelpClick(sender As Object, e As EventArgs)
+    Private Sub OnOpenHelpClick(sender As Object, e As EventArgs) Handles Menu_Help_Plot.Click
         Dim URLLink As String = "https://docs.example/ExampleDocs/Dendrogram.pdf"
         Call HelpLauncher.OpenHelpTopic(URLLink, 0)
     End Sub
 
-    Private Sub OnOpenManualClick(sender As Object, e As EventArgs)
+    Private Sub OnOpenManualClick(sender As Object, e As EventArgs) Handles Menu_Help_CommonComponents.Click
         Dim URLLink As String = "https://video.example/watch?v=dendrogram"
         Call HelpLauncher.OpenHelpTopic(URLLink, 0)
     End Sub

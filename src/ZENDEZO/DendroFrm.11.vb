@@ -229,11 +229,11 @@ Partial Public NotInheritable Class DendroFrm
 		PlotRenderer3.LoadExtendedButtons(Btn)
 	End Sub
 
-	Private Sub OnPictureCheckChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub OnPictureCheckChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbLegend.CheckedChanged
 		' Check changes are ignored until _isInitialized is True.
 		If _isInitialized Then
 
-			ChartHelpers.ApplyPictureDisplayMode(Me.PreviewLabels.Checked, Me.DendroPicture, 0)
+			ChartHelpers.ApplyPictureDisplayMode(Me.tbLegend.Checked, Me.DendroPicture, 0)
 		End If
 	End Sub
 

@@ -252,7 +252,7 @@ Partial Public NotInheritable Class DendroFrm
         _isDendroReady = True
         ' The worker is cancelled only when _dendroIndex4 is 1. The chart file is removed only
         ' when it is 0 and IsEmptyName returns nonzero.
-        If _dendroIndex4 = 1 Then DendroBackGroundWrk.CancelAsync()
+        If _dendroIndex4 = 1 Then PGBackgroundWorker.CancelAsync()
         If Reporting.PathHelper.IsEmptyName(DendroInput.SPL.MetaFileName) <> 0 AndAlso _dendroIndex4 = 0 Then
             Reporting.PathHelper.Remove2(DendroInput.SPL.MetaFileName)
         End If

@@ -85,7 +85,7 @@ Namespace ZENDEZO
         ''' Runs on the worker thread, so it works only from its argument array and the data object
         ''' and touches no controls.
         ''' </summary>
-        Private Sub SummaryVariance_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+        Private Sub SummaryVariance_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles PGBackgroundWorker.DoWork
             'This routine begins off the thread that calls the background worker.
             Dim CImportant As PlotStructures.DendroStructure
             Dim MainIn As PlotStructures.DendroInStructure
@@ -97,7 +97,7 @@ Namespace ZENDEZO
 
         End Sub
 
-        Private Sub SummaryVariance_AfterWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+        Private Sub SummaryVariance_AfterWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles PGBackgroundWorker.RunWorkerCompleted
             'This is the final routine after the analysis work has completed
             If e.Cancelled = False Then
                 If _isInitialized = True Then

@@ -98,7 +98,7 @@ Partial Public NotInheritable Class DendroFrm
 
 #End Region
 
-    Private Sub OnSplitterMoved(ByVal d As Object, ByVal e As System.Windows.Forms.SplitterEventArgs)
+    Private Sub OnSplitterMoved(ByVal d As Object, ByVal e As System.Windows.Forms.SplitterEventArgs) Handles MainSplitter.SplitterMoved
         ' Moves made before initialisation are neither limited nor stored.
         If _isInitialized Then
             ' Once initialised, the splitter can't go past _dendroIndex2. For example, with a

@@ -1938,6 +1938,7 @@ Partial Class DendroFrm
         Me.PreviewPanel = New RenlevoControls.PanelNC()
         Me.MainSplitContainer = New System.Windows.Forms.SplitContainer()
         Me.PGBackgroundWorker = New System.ComponentModel.BackgroundWorker()
+        Me.PGBackgroundWorker.WorkerSupportsCancellation = True
         Me.RENLEVOPictMain = New System.Windows.Forms.PictureBox()
         Me.btnMax = New RenlevoControls.ButtonNC()
         Me.GoodPanel = New RenlevoControls.PanelNC()

@@ -246,7 +246,7 @@ Partial Public NotInheritable Class ForestPlotFrm
         StartRedraw()
     End Sub
 
-    Private Sub RedrawPlot(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RedrawPlot(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuFileNew.Click
         ' Lets pending UI messages finish before the wait cursor is shown and the settings are
         ' rebuilt.
         System.Windows.Forms.Application.DoEvents()
@@ -316,7 +316,7 @@ Partial Public NotInheritable Class ForestPlotFrm
         End With
     End Sub
 
-    Private Sub OkButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OkButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OkButton.Click, menuFileOk.Click
         ' Only OK writes the serialized settings back to PlotInput. _isDirty is False after OK and
         ' True after Cancel.
         _isDirty = False
@@ -324,7 +324,7 @@ Partial Public NotInheritable Class ForestPlotFrm
         Me.Close()
     End Sub
 
-    Private Sub CancelButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CancelButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles menuFileCancel.Click
         ' Closes without touching PlotInput.InString, so the caller keeps its previous settings.
         _isDirty = True
         Me.Close()

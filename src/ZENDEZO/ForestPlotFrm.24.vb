@@ -272,15 +272,15 @@ Partial Public NotInheritable Class ForestPlotFrm
         Return blnProcessed
 
     End Function 'ProcessCmdKey
-    Private Sub OnPositiveButtonClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnPositiveButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles Button02.MouseEnter
         ChartHelpers.ApplyToggleButtonStyle(True, Button02)
     End Sub
 
-    Private Sub OnNegativeButtonClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnNegativeButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles Button02.MouseLeave
         ChartHelpers.ApplyToggleButtonStyle(False, Button02)
     End Sub
 
-    Private Sub RefreshLayout(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub RefreshLayout(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Button02.MouseDown
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
 
@@ -290,7 +290,7 @@ Partial Public NotInheritable Class ForestPlotFrm
 
     End Sub
 
-    Private Sub OnKeyDownActivate(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnKeyDownActivate(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Button02.KeyDown
 
         'requirement of pressing enter key.
         If e.KeyData = Keys.Space Or e.KeyData = Keys.Return Then
@@ -302,7 +302,7 @@ Partial Public NotInheritable Class ForestPlotFrm
 
     End Sub
 
-    Private Sub OnStartButtonClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnStartButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles btnDetach.Click
 
         If GlobalSettings.PlotHeight = 0 Then
             ' The first click only sets the value to 1. Later clicks show the other form. Either
@@ -317,7 +317,7 @@ Partial Public NotInheritable Class ForestPlotFrm
     End Sub
 
 
-    Private Sub OnCheckboxChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnCheckboxChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBox04.CheckedChanged
         ' Changes are ignored until _isInitialized2 is set, so setting the check state during
         ' setup does not apply a display mode.
         If _isInitialized2 Then
@@ -329,12 +329,12 @@ Partial Public NotInheritable Class ForestPlotFrm
         Button03.PerformClick()
     End Sub
 
-    Private Sub OnResetClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnResetClick(ByVal sender As Object, ByVal e As EventArgs) Handles ActionButton.Click
         ResourceParser.LoadTextEntries()
     End Sub
 
 
-    Private Sub OnGraphicsTypeChanged(sender As Object, e As EventArgs)
+    Private Sub OnGraphicsTypeChanged(sender As Object, e As EventArgs) Handles CancelInteractiveCheck.CheckedChanged
         ' Types 0 and 1 drive IsPrinting, and type 2 drives IsSaved. Any other type leaves both
         ' unchanged.
         Select Case PlotInput.SPL.GraphicsInitType

@@ -38,7 +38,7 @@ Partial Public NotInheritable Class ForestPlotFrm
         AppHost.Forms.InformationForm.ShowInformation(CType(PlotInput.SPL.GraphicsInitType, Enums._GraphicsInitType), Me)
 	End Sub
 
-	Private Sub SplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs)
+	Private Sub SplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs) Handles MainSplitter.SplitterMoved
         ' Ignore splitter moves made during setup.
         If _isInitialized2 = True Then
             If MainSplitter.SplitterDistance > _maxValue Then

@@ -129,7 +129,7 @@ Partial Public NotInheritable Class HistogramFrm
             StartBackgroundRedraw()
         End If
     End Sub
-    Private Sub RedrawChart(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RedrawChart(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuFileNew.Click
         ' Pending messages are processed before the wait cursor is shown.
         Application.DoEvents()
         Cursor.Current = Cursors.WaitCursor
@@ -148,7 +148,7 @@ Partial Public NotInheritable Class HistogramFrm
         StartBackgroundRedraw()
     End Sub
 
-    Private Sub OpenFileClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OpenFileClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuFileLoad.Click
         Dim objOpenFileDialog As New OpenFileDialog
 
         With objOpenFileDialog
@@ -179,7 +179,7 @@ Partial Public NotInheritable Class HistogramFrm
         End With
     End Sub
 
-    Private Sub SaveFileClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SaveFileClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuFileSave.Click
         Dim objSaveFileDialog As New SaveFileDialog
         With objSaveFileDialog
             .Filter = Reporting.StringTable.ReadString(206698)
@@ -205,7 +205,7 @@ Partial Public NotInheritable Class HistogramFrm
         End With
     End Sub
 
-    Private Sub OkClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OkClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOK.Click, MenuFileOK.Click
         ' False marks acceptance; Cancel sets True. The caller can read it after Close.
         _boolSetting1 = False
         ' Only OK writes the serialized settings back to ScatterPlot.InString; Cancel leaves it
@@ -214,7 +214,7 @@ Partial Public NotInheritable Class HistogramFrm
         Close()
     End Sub
 
-    Private Sub CancelClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CancelClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCancel.Click, MenuFileCancel.Click
         _boolSetting1 = True
         Close()
     End Sub

@@ -70,11 +70,11 @@ Partial Public NotInheritable Class HistogramFrm
         SetPrimaryButton(DirectCast(button, ButtonNC))
     End Sub
 
-    Private Sub HandleMouseClick(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub HandleMouseClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles PrimaryButton.MouseClick
         If e.Button = MouseButtons.Left Then
             Dim button As Button = GetPrimaryButton()
-            Dim curvedPanel As Panel = CurvedPanel
-            Dim titlePanel As Panel = TitlePanel
+            Dim curvedPanel As Panel = Me.CurvedPanel
+            Dim titlePanel As Panel = Me.TitlePanel
             Dim splitter As SplitContainer = SplitContainer53
             ' The panels collapse or expand according to whether PlotWidth is 0. The changed
             ' controls are then written back through their setters.
@@ -86,14 +86,14 @@ Partial Public NotInheritable Class HistogramFrm
         End If
     End Sub
 
-    Private Sub HandleKeyActivate(ByVal sender As Object, ByVal e As KeyEventArgs)
+    Private Sub HandleKeyActivate(ByVal sender As Object, ByVal e As KeyEventArgs) Handles PrimaryButton.KeyDown
         If e.KeyData = Keys.Enter Or e.KeyData = Keys.Space Then
             ' Enter and Space act like a left click.
             Me.HandleMouseClick(sender, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
         End If
     End Sub
 
-    Private Sub HandleCounterUpdate(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleCounterUpdate(ByVal sender As Object, ByVal e As EventArgs) Handles BtnDetach.Click
         Dim RR As Integer = GlobalSettings.PlotHeight
         ' A PlotHeight of 0 becomes 1 without showing the meta form. For example, 0 leads to a
         ' metafile request for "1".
@@ -113,7 +113,7 @@ Partial Public NotInheritable Class HistogramFrm
         ButtonOne.PerformClick()
     End Sub
 
-    Private Sub UpdatePictureFromCheckBox(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub UpdatePictureFromCheckBox(ByVal sender As Object, ByVal e As EventArgs) Handles ShowLabelsCheckBox.CheckedChanged
         ' The picture mode changes only while _boolSetting3 is set.
         If _boolSetting3 Then
             Dim showLabels As Boolean = ShowLabelsCheckBox.Checked
@@ -127,14 +127,14 @@ Partial Public NotInheritable Class HistogramFrm
         ResourceParser.LoadTextEntries()
     End Sub
 
-    Private Sub SaveCheckBoxSetting(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub SaveCheckBoxSetting(ByVal sender As Object, ByVal e As EventArgs) Handles Check_CancelInteractive.CheckedChanged
         ' Types 0 and 1 store the choice as the print setting and type 2 as the save setting. Any
         ' other type changes nothing.
         Select Case ScatterPlot.ScatterParms.GraphicsInitType
             Case 0, 1
-                GlobalSettings.IsPrinting = CancelInteractiveCheckBox.Checked
+                GlobalSettings.IsPrinting = Check_CancelInteractive.Checked
             Case 2
-                GlobalSettings.IsSaved = CancelInteractiveCheckBox.Checked
+                GlobalSettings.IsSaved = Check_CancelInteractive.Checked
         End Select
     End Sub
 End Class

@@ -203,7 +203,7 @@ Partial Public NotInheritable Class HistogramFrm
         My.Forms.InformationFrm.ShowInformation(ScatterPlot.ScatterParms.GraphicsInitType, Me)
     End Sub
 
-    Private Sub HandleSplitterMoved(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.SplitterEventArgs)
+    Private Sub HandleSplitterMoved(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.SplitterEventArgs) Handles MainSplitContainer.SplitterMoved
 
         'Don't let people cut off Category names on the left
         If _boolSetting3 Then

@@ -2146,7 +2146,7 @@ Partial Class HistogramFrm
         Me.SpinBoxControl56 = New RenlevoControls.SpinBoxNC()
         Me.HistogramWorker = New System.ComponentModel.BackgroundWorker()
         Me.HistogramWorker.WorkerSupportsCancellation = True
-        Me.ChartPictureBox = New System.Windows.Forms.PictureBox()
+        Me.ChartPictureBox = New RenlevoControls.PictureBoxNC()
         Me.Button9 = New RenlevoControls.ButtonNC()
         Me.Button7 = New RenlevoControls.ButtonNC()
         Me.BinWidthLabel = New RenlevoControls.LabelNC()

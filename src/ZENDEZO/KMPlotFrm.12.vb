@@ -237,7 +237,7 @@ Partial Public NotInheritable Class KMPlotFrm
 
 #Region " Procedures (Toolbar) "
 
-    Private Sub RefreshPlotClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RefreshPlotClick(ByVal sender As Object, ByVal e As EventArgs) Handles Menu_File_New.Click
 
         'Updates the entire model object using data from the panel.
         Application.DoEvents()
@@ -268,7 +268,7 @@ Partial Public NotInheritable Class KMPlotFrm
 
     End Sub
 
-    Private Sub LoadDataFileClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub LoadDataFileClick(ByVal sender As Object, ByVal e As EventArgs) Handles Menu_File_Load.Click
         Dim dlgOpen As New OpenFileDialog
 
         'Set values

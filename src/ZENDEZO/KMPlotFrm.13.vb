@@ -65,7 +65,7 @@ Partial Public NotInheritable Class KMPlotFrm
     Me.Close()
   End Sub
 
-  Private Sub OnCancelClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub OnCancelClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Cancel.Click, Menu_File_Cancel.Click
     _isLoaded2 = True
     Me.Close()
   End Sub

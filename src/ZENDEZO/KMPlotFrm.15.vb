@@ -59,7 +59,7 @@ Partial Public NotInheritable Class KMPlotFrm
         PlotRenderer3.LoadExtendedButtons(MB)
     End Sub
 
-    Private Sub OnMenuItemValueSelected(d As Object, e As EventArgs)
+    Private Sub OnMenuItemValueSelected(d As Object, e As EventArgs) Handles TMS6_1.Click, TMS6_2.Click, TMS6_3.Click, TMS6_4.Click, TMS6_5.Click, TMS6_6.Click, TMS6_7.Click, TMS6_8.Click, TMS6_9.Click, TMS6_10.Click, TMS6_11.Click
         Dim MI As ToolStripMenuItem = CType(d, ToolStripMenuItem)
         Dim MB As ContextMenuStrip = CType(MI.Owner, ContextMenuStrip)
         Dim UD As NumericUpDown = CType(MB.SourceControl, NumericUpDown)
@@ -72,7 +72,7 @@ Partial Public NotInheritable Class KMPlotFrm
     ''' <summary>
     ''' Same rules as OnMenuItemValueSelected.
     ''' </summary>
-    Private Sub OnMenuItemValueChosen(d As Object, e As EventArgs)
+    Private Sub OnMenuItemValueChosen(d As Object, e As EventArgs) Handles TSM2_1.Click, TSM2_2.Click, TSM2_3.Click, TSM2_4.Click, TSM2_5.Click, TSM2_6.Click, TSM2_7.Click, TSM2_8.Click, TSM2_9.Click, TSM2_10.Click, TSM2_11.Click
         Dim MI As ToolStripMenuItem = CType(d, ToolStripMenuItem)
         Dim MB As ContextMenuStrip = CType(MI.Owner, ContextMenuStrip)
         Dim UD As NumericUpDown = CType(MB.SourceControl, NumericUpDown)

@@ -157,7 +157,7 @@ Partial Public NotInheritable Class KMPlotFrm
         End With
     End Sub
 
-	Private Sub PlotWorkerDoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+	Private Sub PlotWorkerDoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles PlotWorker.DoWork
 		Dim pinCopy As KMPlotInType
 		Dim plotCopy As KMPlotType
 		' The worker renders from clones, so the form can keep editing Plot and PlotInput while
@@ -169,7 +169,7 @@ Partial Public NotInheritable Class KMPlotFrm
 		PlotWorker = worker
 	End Sub
 
-	Private Sub PlotWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+	Private Sub PlotWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles PlotWorker.RunWorkerCompleted
 		' A cancelled run neither loads the image nor adds to _countD.
 		If Not e.Cancelled Then
 			If Me._isLoaded Then

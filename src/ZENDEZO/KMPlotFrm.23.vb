@@ -385,8 +385,8 @@ Partial Public NotInheritable Class KMPlotFrm
             ' The panels collapse when PlotWidth is 0 and expand otherwise.
             Dim Collapse As Boolean = (Reporting.GlobalSettings.PlotWidth = 0)
             Dim ApplyBut As System.Windows.Forms.Button = GetApplyButton()
-            Dim CurvedPanel As System.Windows.Forms.Panel = CurvedPanel
-            Dim ToolbarPanel As System.Windows.Forms.Panel = ToolbarPanel
+            Dim CurvedPanel As System.Windows.Forms.Panel = Me.CurvedPanel
+            Dim ToolbarPanel As System.Windows.Forms.Panel = Me.ToolbarPanel
             Dim MainSplit As System.Windows.Forms.SplitContainer = MainSplitContainer
             Reporting.ChartHelpers.TogglePanelCollapse(Collapse, ApplyBut, CurvedPanel, ToolbarPanel, MainSplit)
             ' The helper works on the controls passed in, and each one is stored back through its
@@ -406,7 +406,7 @@ Partial Public NotInheritable Class KMPlotFrm
         End If
     End Sub
 
-    Private Sub OnOkClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnOkClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Detach.Click
 
         Dim tFrm As System.Windows.Forms.Form
 
@@ -432,7 +432,7 @@ Partial Public NotInheritable Class KMPlotFrm
         ExportButton.PerformClick()
     End Sub
 
-    Private Sub OnCheckBoxChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnCheckBoxChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutoScaleCheckBox.CheckedChanged
         ' Check changes raised before loading completes are ignored, so filling the form does not
         ' change the picture display mode.
         If _isLoaded Then
@@ -443,11 +443,11 @@ Partial Public NotInheritable Class KMPlotFrm
         End If
     End Sub
 
-    Private Sub OnHelpClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnHelpClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSlot31.Click
         Reporting.ResourceParser.LoadTextEntries()
     End Sub
 
-    Private Sub OnGraphicsInitChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnGraphicsInitChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxSlot33.CheckedChanged
         ' The same checkbox drives IsPrinting for init types 0 and 1 and IsSaved for type 2. Any
         ' other type changes nothing.
         Select Case PlotInput.SPL.GraphicsInitType

@@ -144,7 +144,7 @@ Partial Public NotInheritable Class KMPlotFrm
 
     End Sub
 
-    Private Sub OnSplitterMoved(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.SplitterEventArgs)
+    Private Sub OnSplitterMoved(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.SplitterEventArgs) Handles MainSplitter.SplitterMoved
         ' Moves during the first load are ignored, so setting the distances there does not
         ' overwrite SavedSplitterDistance.
         If _isLoaded Then

@@ -444,7 +444,7 @@ Partial Public NotInheritable Class KMPlotFrm
     Friend WithEvents ComboBoxSlot51 As RenlevoControls.ComboBoxNC
     Friend WithEvents ComboBoxSlot54 As RenlevoControls.ComboBoxNC
     Friend WithEvents ContentPanel As RenlevoControls.PanelNC
-    Friend WithEvents CurvedPanel As RenlevoControls.PanelNC
+    Friend WithEvents CurvedPanel As RenlevoControls.PanelCurvedNC
     Friend WithEvents DropDownAtRiskTableShowGroups As RenlevoControls.ComboBoxNC
     Friend WithEvents ExportButton As RenlevoControls.ButtonNC
     Friend WithEvents FooterPanel As RenlevoControls.PanelNC
@@ -2215,7 +2215,7 @@ Partial Public NotInheritable Class KMPlotFrm
         Me.ContextMenu = New System.Windows.Forms.ContextMenuStrip()
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip()
         Me.contextMenuStrip2 = New System.Windows.Forms.ContextMenuStrip()
-        Me.CurvedPanel = New RenlevoControls.PanelNC()
+        Me.CurvedPanel = New RenlevoControls.PanelCurvedNC()
         Me.DropDown_AtRiskTableContents = New RenlevoControls.ComboBoxNC()
         Me.DropDown_AtRiskTableDispLineGrp = New RenlevoControls.ComboBoxNC()
         Me.DropDown_AtRiskTableGLabelColorSource = New RenlevoControls.ComboBoxNC()
@@ -2888,8 +2888,9 @@ Partial Public NotInheritable Class KMPlotFrm
         Me.panelSymbols = New RenlevoControls.PanelNC()
         Me.panelSymbols1G = New RenlevoControls.PanelNC()
         Me.PicBox = New RenlevoControls.PictureBoxNC()
-        Me.PlotPictureBox = New System.Windows.Forms.PictureBox()
+        Me.PlotPictureBox = New RenlevoControls.PictureBoxNC()
         Me.PlotWorker = New System.ComponentModel.BackgroundWorker()
+        Me.PlotWorker.WorkerSupportsCancellation = True
         Me.radio1 = New RenlevoControls.RadioButtonNC()
         Me.radio10 = New RenlevoControls.RadioButtonNC()
         Me.radio11 = New RenlevoControls.RadioButtonNC()
@@ -5646,6 +5647,8 @@ Partial Public NotInheritable Class KMPlotFrm
         Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File, Me.HelpMenuItem})
         Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_New, Me.Menu_File_Load, Me.Menu_File_Save, Me.Menu_File_OK, Me.Menu_File_Cancel})
         Me.HelpMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AboutMenuItem, Me.Menu_Help_CommonComponents})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TMS6_1, Me.TMS6_2, Me.TMS6_3, Me.TMS6_4, Me.TMS6_5, Me.TMS6_6, Me.TMS6_7, Me.TMS6_8, Me.TMS6_9, Me.TMS6_10, Me.TMS6_11})
+        Me.contextMenuStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TSM2_1, Me.TSM2_2, Me.TSM2_3, Me.TSM2_4, Me.TSM2_5, Me.TSM2_6, Me.TSM2_7, Me.TSM2_8, Me.TSM2_9, Me.TSM2_10, Me.TSM2_11})
         Me.ResumeLayout(False)
     End Sub
 

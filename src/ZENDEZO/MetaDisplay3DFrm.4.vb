@@ -62,11 +62,11 @@ Partial Public NotInheritable Class MetaDisplay3DFrm
 
     End Sub
 
-    Private Sub OnCloseClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OnCloseClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ActionButton.Click
         Me.Close()
     End Sub
 
-    Private Sub OnChartResize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OnChartResize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ModeCheckBox.CheckedChanged
 
         If Initialized = False Then Exit Sub
 
@@ -80,7 +80,7 @@ Partial Public NotInheritable Class MetaDisplay3DFrm
 
     End Sub
 
-    Private Sub OnActionButtonClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ActionButton.Click
+    Private Sub OnActionButtonClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ActionButton2.Click
 
         ' The button toggles. When _hasPendingChanges is True it collapses the panel, otherwise it
         ' expands it.

@@ -217,7 +217,7 @@ Namespace ZENDEZO
     ''' <summary>
     ''' Resets the plot to the defaults for FormKind, then rebuilds the controls from it.
     ''' </summary>
-    Private Sub RefreshPlot(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RefreshPlot(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_File_New.Click
 
       ' Lets pending window messages run before the wait cursor is shown.
       System.Windows.Forms.Application.DoEvents()
@@ -246,7 +246,7 @@ Namespace ZENDEZO
     ''' Loads a saved plot definition from a user-chosen file. If the dialog is cancelled, nothing
     ''' changes.
     ''' </summary>
-    Private Sub OpenDataFile(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OpenDataFile(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_File_Load.Click
 
       Dim OpenFileDialog1 As OpenFileDialog = New OpenFileDialog()
       Dim reader As System.IO.StreamReader

@@ -7,7 +7,7 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class MosaicPlotFrm
    Inherits Form
 
-   Private Sub SaveDataFile(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub SaveDataFile(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_File_Save.Click
       Dim D As New SaveFileDialog
       With D
          Select Case MosaicPlot.PlotType
@@ -37,7 +37,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
       End With
    End Sub
 
-   Private Sub OkButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub OkButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_OK.Click, Menu_File_OK.Click
       IsModified = False
       ' OK writes the current settings back into InStructure before closing. Cancel leaves
       ' InStructure.InString as it was.
@@ -45,7 +45,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
       Me.Close()
    End Sub
 
-   Private Sub CancelButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub CancelButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Cancel.Click, Menu_File_Cancel.Click
       IsModified = True
       Me.Close()
    End Sub
@@ -62,7 +62,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
       End Select
    End Sub
 
-   Private Sub ShowGeneralHelp(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub ShowGeneralHelp(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_Help_CommonComponents.Click
       HelpLauncher.OpenHelpTopic(StringTable.ReadString(55222), 0)
    End Sub
 

@@ -269,7 +269,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
    ''' CInt rounds to even, so "2.5" gives 2, and non-numeric text throws. A value outside Minimum
    ''' to Maximum makes NumericUpDown throw ArgumentOutOfRangeException.
    ''' </summary>
-   Private Sub SetValueFromMenuItem(ByVal Sender As Object, ByVal EventArgs As EventArgs)
+   Private Sub SetValueFromMenuItem(ByVal Sender As Object, ByVal EventArgs As EventArgs) Handles TMS6_1.Click, TMS6_2.Click, TMS6_3.Click, TMS6_4.Click, TMS6_5.Click, TMS6_6.Click, TMS6_7.Click, TMS6_8.Click, TMS6_9.Click, TMS6_10.Click, TMS6_11.Click
       Dim menu As ContextMenuStrip = CType(CType(Sender, ToolStripMenuItem).Owner, ContextMenuStrip)
       Dim upDown As NumericUpDown = CType(menu.SourceControl, NumericUpDown)
       upDown.Value = CInt(CType(Sender, ToolStripMenuItem).Text)
@@ -278,7 +278,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
    ''' <summary>
    ''' Does the same as SetValueFromMenuItem, with the same rules on text and range.
    ''' </summary>
-   Private Sub SetValueFromMenuItemAlt(ByVal Sender As Object, ByVal EventArgs As EventArgs)
+   Private Sub SetValueFromMenuItemAlt(ByVal Sender As Object, ByVal EventArgs As EventArgs) Handles TSM2_1.Click, TSM2_2.Click, TSM2_3.Click, TSM2_4.Click, TSM2_5.Click, TSM2_6.Click, TSM2_7.Click, TSM2_8.Click, TSM2_9.Click, TSM2_10.Click, TSM2_11.Click
       Dim menu As ContextMenuStrip = CType(CType(Sender, ToolStripMenuItem).Owner, ContextMenuStrip)
       Dim upDown As NumericUpDown = CType(menu.SourceControl, NumericUpDown)
       upDown.Value = CInt(CType(Sender, ToolStripMenuItem).Text)

@@ -265,7 +265,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
 	' Procedure:			BuildPlotInBackground
 	' Purpose:				Do the background thread recalculation
 	'******************************************************************************
-    Private Sub BuildPlotInBackground(ByVal sender As System.Object, ByVal e As DoWorkEventArgs)
+    Private Sub BuildPlotInBackground(ByVal sender As System.Object, ByVal e As DoWorkEventArgs) Handles Worker.DoWork
         Dim pPF As MosaicPlotting.MosaicPlotStructure
         Dim pPD As MosaicPlotting.MosaicInStructure
         ' The worker builds from Clone results of the passed settings and input, not from the
@@ -283,7 +283,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
 	' Procedure:			OnPlotCompleted
 	' Purpose:				Show the finished plot and remove its temporary file
 	'******************************************************************************
-    Private Sub OnPlotCompleted(ByVal sender As System.Object, ByVal e As RunWorkerCompletedEventArgs)
+    Private Sub OnPlotCompleted(ByVal sender As System.Object, ByVal e As RunWorkerCompletedEventArgs) Handles Worker.RunWorkerCompleted
         Dim Metafilename As String
         ' A cancelled run leaves the preview and _controlCount unchanged. The steps after this
         ' block still run.

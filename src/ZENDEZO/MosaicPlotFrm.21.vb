@@ -175,7 +175,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
 #End Region
 
 #Region "Set Run Button"
-    Private Sub OnSelectAllClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnSelectAllClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FirstButton.MouseEnter
         Dim state As Boolean
         state = True
 
@@ -187,7 +187,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
         SetFirstButton(CType(firstButton, ButtonNC))
     End Sub
 
-    Private Sub OnClearAllClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnClearAllClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FirstButton.MouseLeave
         Dim state As Boolean
         state = False
 
@@ -200,13 +200,13 @@ Partial Public NotInheritable Class MosaicPlotFrm
 #End Region
 
 #Region "Show /HideDisplayButton"
-    Private Sub OnPanelClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnPanelClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles FirstButton.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Left Then
             ' The helper treats PlotWidth 0 as the unlocked state.
             Dim isUnlocked As Boolean = (GlobalSettings.PlotWidth = 0)
             Dim toggleButton As Button = GetFirstButton()
-            Dim curvedPanel As Panel = CurvedPanel
-            Dim fifthPanel As Panel = FifthPanel
+            Dim curvedPanel As Panel = Me.CurvedPanel
+            Dim fifthPanel As Panel = Me.FifthPanel
             Dim splitter As SplitContainer = GetSplitContainer()
             Call ChartHelpers.TogglePanelCollapse( _
                                                   isUnlocked, _
@@ -223,7 +223,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
 
     End Sub
 
-    Private Overloads Sub OnKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Overloads Sub OnKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles FirstButton.KeyDown
         ' KeyData includes modifiers, so Shift+Enter or Ctrl+Space do not trigger the toggle.
         If e.KeyData = Keys.Space Or e.KeyData = Keys.Enter Then
             OnPanelClick(sender, New System.Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
@@ -259,7 +259,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
 
 
 #Region "DisplaySurfaceLinesCheckBox"
-    Private Sub OnPictureCheckChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnPictureCheckChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SecondCheckBox.CheckedChanged
         ' Ignores check changes while _eventsEnabled is False.
         If _eventsEnabled Then
             Dim chkBox As Boolean = SecondCheckBox.Checked
@@ -272,7 +272,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
 
 
 #Region "Link Info"
-    Private Sub OnHelpClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnHelpClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonNc1.Click
         Call ResourceParser.LoadTextEntries()
     End Sub
 
@@ -281,14 +281,14 @@ Partial Public NotInheritable Class MosaicPlotFrm
 
 #Region "Options To Pass to LS Initfrm_OPt"
 
-    Private Sub OnGraphicsTypeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnGraphicsTypeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles checkCancelInteractive.CheckedChanged
         ' CRT and TXT map the box to IsPrinting, and SPR maps it to IsSaved. Any other type leaves
         ' both unchanged.
         Select Case InStructure.SPL.GraphicsInitType
             Case Enums._GraphicsInitType.None, Enums._GraphicsInitType.PanelFrmNoData
-                GlobalSettings.IsPrinting = SelectCheckBox.Checked
+                GlobalSettings.IsPrinting = checkCancelInteractive.Checked
             Case Enums._GraphicsInitType.PanelFrmData
-                GlobalSettings.IsSaved = SelectCheckBox.Checked
+                GlobalSettings.IsSaved = checkCancelInteractive.Checked
         End Select
     End Sub
 

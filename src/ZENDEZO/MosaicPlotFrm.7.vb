@@ -7,7 +7,7 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class MosaicPlotFrm
 	Inherits System.Windows.Forms.Form
 
-	Private Sub OnSplitterMoved(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.SplitterEventArgs)
+	Private Sub OnSplitterMoved(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.SplitterEventArgs) Handles MainSplitter.SplitterMoved
 		' Does nothing while _eventsEnabled is False.
 		If Not _eventsEnabled Then Exit Sub
 

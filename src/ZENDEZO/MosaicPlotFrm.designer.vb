@@ -2251,7 +2251,8 @@ Partial Class MosaicPlotFrm
         Me.ComboBox13 = New RenlevoControls.ComboBoxNC()
         Me.ComboBox33 = New RenlevoControls.ComboBoxNC()
         Me.Worker = New System.ComponentModel.BackgroundWorker()
-        Me.PictureBox = New System.Windows.Forms.PictureBox()
+        Me.Worker.WorkerSupportsCancellation = True
+        Me.PictureBox = New RenlevoControls.PictureBoxNC()
         Me.LegendPanel2 = New RenlevoControls.PanelNC()
         Me.ChartPanel = New RenlevoControls.PanelNC()
         Me.TitleUnderline = New RenlevoControls.HeadingUnderline()

@@ -39,7 +39,7 @@ Partial Public NotInheritable Class OddsRatioFrm
     End Sub
 
 
-    Private Sub CloseForm(d As Object, e As EventArgs)
+    Private Sub CloseForm(d As Object, e As EventArgs) Handles ButtonNC03.Click
         Me.Close()
     End Sub
 

@@ -128,7 +128,7 @@ Partial Public Class OddsRatioFrm
 
     End Sub
 
-    Private Sub ShowHelp(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub ShowHelp(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CloseButton.Click
 
         Dim topic As String = StringTable.ReadString(250701)
         HelpLauncher.OpenHelpTopic(topic, 0)

@@ -183,9 +183,9 @@ Partial Public NotInheritable Class ParetoFrm
         End If
 
         Dim button As Button = GetHelpButton()
-        Dim curvedPanel As Panel = CurvedPanel
-        Dim mainPanel As Panel = MainPanel
-        Dim mainSplit As SplitContainer = MainSplit
+        Dim curvedPanel As Panel = Me.CurvedPanel
+        Dim mainPanel As Panel = Me.MainPanel
+        Dim mainSplit As SplitContainer = Me.MainSplit
         ' The collapse state follows PlotWidth = 0; the changed controls are stored back through
         ' the setters.
         ChartHelpers.TogglePanelCollapse(GlobalSettings.PlotWidth = 0, button, curvedPanel, mainPanel, mainSplit)
@@ -230,7 +230,7 @@ Partial Public NotInheritable Class ParetoFrm
 
     End Sub
 
-    Private Sub OnCheckChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnCheckChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OptionCheck.CheckedChanged
 
         ' Check changes are ignored until _eventsWired is True.
         If _eventsWired Then
@@ -241,12 +241,12 @@ Partial Public NotInheritable Class ParetoFrm
 
     End Sub
 
-    Private Sub OnRefreshClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnRefreshClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonNc1.Click
         ResourceParser.LoadTextEntries()
 
     End Sub
 
-    Private Sub OnGraphicsTypeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnGraphicsTypeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckCancelInteractive.CheckedChanged
         ' Types 0 and 1 set IsPrinting, type 2 sets IsSaved; any other type leaves both unchanged.
         Select Case BoxPlot.SPL.GraphicsInitType
             Case 0, 1

@@ -227,7 +227,7 @@ Namespace ZENDEZO
         ''' Dragging MainSplitter past _intValue15 (ScaleX(610) from the load) snaps it back to that
         ''' value. The result is kept in _intValue14 so Resize can reapply it.
         ''' </summary>
-        Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs)
+        Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs) Handles MainSplitter.SplitterMoved
             If Not _eventsWired Then Exit Sub
 
 

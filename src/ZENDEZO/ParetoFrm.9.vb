@@ -175,7 +175,7 @@ Partial Public NotInheritable Class ParetoFrm
         StartBackgroundRedraw()
     End Sub
 
-    Private Sub OnRecalculateClick(d As Object, e As System.EventArgs)
+    Private Sub OnRecalculateClick(d As Object, e As System.EventArgs) Handles Menu_File_New.Click
         ' Pending messages are handled before the wait cursor is shown.
         System.Windows.Forms.Application.DoEvents()
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -217,7 +217,7 @@ Partial Public NotInheritable Class ParetoFrm
         End With
     End Sub
 
-    Private Sub OnSaveClick(d As Object, e As System.EventArgs)
+    Private Sub OnSaveClick(d As Object, e As System.EventArgs) Handles Menu_File_Save.Click
         Dim dlg As New Windows.Forms.SaveFileDialog
 
         With dlg
@@ -238,7 +238,7 @@ Partial Public NotInheritable Class ParetoFrm
         End With
     End Sub
 
-    Private Sub OnOkClick(d As Object, e As System.EventArgs)
+    Private Sub OnOkClick(d As Object, e As System.EventArgs) Handles Btn_OK.Click, Menu_File_OK.Click
         'close the form, specific for different forms
         _isFlagSet = False
         ' On OK, BoxPlot.InString gets the serialized settings before the form closes. Cancel
@@ -247,12 +247,12 @@ Partial Public NotInheritable Class ParetoFrm
         Me.Close()
     End Sub
 
-    Private Sub OnCancelClick(d As Object, e As System.EventArgs)
+    Private Sub OnCancelClick(d As Object, e As System.EventArgs) Handles Btn_Cancel.Click, Menu_File_Cancel.Click
         _isFlagSet = True
         Me.Close()
     End Sub
 
-    Private Sub OnHelpClick(d As Object, e As System.EventArgs)
+    Private Sub OnHelpClick(d As Object, e As System.EventArgs) Handles Menu_Help_Plot.Click
         Dim DefaultTopic As String = StringTable.ReadString(298562)
         HelpLauncher.OpenHelpTopic(DefaultTopic, 0)
     End Sub

@@ -2253,7 +2253,7 @@ Partial Class ParetoFrm
         Me.CheckBox11 = New RenlevoControls.CheckBoxNC()
         Me.CurvedPanel = New RenlevoControls.PanelCurvedNC()
         Me.OptionCheck = New RenlevoControls.CheckBoxNC()
-        Me.PreviewPicture = New System.Windows.Forms.PictureBox()
+        Me.PreviewPicture = New RenlevoControls.PictureBoxNC()
         Me.ContentPanel2 = New RenlevoControls.PanelNC()
         Me.HelpMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MainSplitter = New System.Windows.Forms.SplitContainer()

@@ -35,12 +35,12 @@ Partial Public NotInheritable Class PieChartFrm
 		ChartInput.InString = _pieChart.Serialize()
 		Me.Close()
 	End Sub
-	Private Sub CancelClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub CancelClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Cancel.Click, Menu_File_Cancel.Click
 		_isDirty = True
 		Me.Close()
 	End Sub
 
-	Private Sub OpenHelpClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub OpenHelpClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_Help_Plot.Click
 		Dim Topic As String = StringTable.ReadString(314538)
 		Call HelpLauncher.OpenHelpTopic(Topic, 0)
 	End Sub

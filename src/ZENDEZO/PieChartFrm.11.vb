@@ -216,7 +216,7 @@ Partial Public NotInheritable Class PieChartFrm
 
     End Sub
 
-    Private Sub UpdatePreviewPicture(sender As Object, e As EventArgs)
+    Private Sub UpdatePreviewPicture(sender As Object, e As EventArgs) Handles CheckBoxFifth.CheckedChanged
         ' Skips the update until the form has finished loading, so CheckedChanged events raised
         ' during setup do nothing.
         If _isLoaded Then

@@ -127,7 +127,7 @@ Partial Public NotInheritable Class PieChartFrm
 	''' must convert with CInt. A value outside the control's Minimum and Maximum throws
 	''' ArgumentOutOfRangeException.
 	''' </summary>
-	Private Sub OnNumericMenuItemClicked(ByVal sender As Object, ByVal e As EventArgs)
+	Private Sub OnNumericMenuItemClicked(ByVal sender As Object, ByVal e As EventArgs) Handles TMS6_1.Click, TMS6_2.Click, TMS6_3.Click, TMS6_4.Click, TMS6_5.Click, TMS6_6.Click, TMS6_7.Click, TMS6_8.Click, TMS6_9.Click, TMS6_10.Click, TMS6_11.Click
 		Dim Menu As ToolStripMenuItem
 		Dim Sheet As ContextMenuStrip
 		Menu = CType(sender, ToolStripMenuItem) 'this is the selected menu item
@@ -136,7 +136,7 @@ Partial Public NotInheritable Class PieChartFrm
 		Name = CType(Sheet.SourceControl, NumericUpDown)
 		Name.Value = CInt(Menu.Text)
 	End Sub
-	Private Sub OnNumericMenuItemSelected(ByVal sender As Object, ByVal e As EventArgs)
+	Private Sub OnNumericMenuItemSelected(ByVal sender As Object, ByVal e As EventArgs) Handles TSM2_1.Click, TSM2_2.Click, TSM2_3.Click, TSM2_4.Click, TSM2_5.Click, TSM2_6.Click, TSM2_7.Click, TSM2_8.Click, TSM2_9.Click, TSM2_10.Click, TSM2_11.Click
 		Dim Menu As ToolStripMenuItem
 		Dim Sheet As ContextMenuStrip
 		Menu = CType(sender, ToolStripMenuItem) 'this is the selected menu item

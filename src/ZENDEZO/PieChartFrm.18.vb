@@ -85,7 +85,7 @@ Partial Public NotInheritable Class PieChartFrm
         Call ChartHelpers.TogglePanelCollapse(GlobalSettings.PlotWidth = 0, ButtonSecond, PanelCurvedFirst, PanelNinth, SplitContainerFirst)
     End Sub
 
-    Private Sub OnNextClick(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+    Private Sub OnNextClick(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Btn_Detach.Click
         ' The first click only sets PlotHeight to 1. Later clicks show the meta display form
         ' instead.
         If GlobalSettings.PlotHeight = 0 Then
@@ -113,7 +113,7 @@ Partial Public NotInheritable Class PieChartFrm
         End If
     End Sub
 
-    Private Sub OnSplitterMoved(sender As Object, e As SplitterEventArgs)
+    Private Sub OnSplitterMoved(sender As Object, e As SplitterEventArgs) Handles MainSplitContainer.SplitterMoved
         ' Moves raised before loading finishes are ignored.
         If _isLoaded Then
             ' The splitter may move left freely but never past its default distance. Dragging
@@ -126,11 +126,11 @@ Partial Public NotInheritable Class PieChartFrm
         End If
     End Sub
 
-    Private Sub OnRefreshClick(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OnRefreshClick(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles CloseButton.Click
         Call ResourceParser.LoadTextEntries()
     End Sub
 
-    Private Sub OnGraphicsTypeChanged(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OnGraphicsTypeChanged(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles CheckCancelInteractive.CheckedChanged
         ' The checkbox drives IsPrinting for pie and disk charts and IsSaved for donut charts.
         ' Other chart types change nothing.
         Select Case ChartInput.SpInParms.GraphicsInitType

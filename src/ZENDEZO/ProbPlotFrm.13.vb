@@ -232,7 +232,7 @@ Partial Public NotInheritable Class ProbPlotFrm
         StartBackgroundRedraw()
     End Sub
 
-    Private Sub RefreshPlotClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RefreshPlotClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_File_New.Click
 
         ' Pending messages are processed before the wait cursor is set.
         Application.DoEvents()
@@ -254,7 +254,7 @@ Partial Public NotInheritable Class ProbPlotFrm
 
     End Sub
 
-    Private Sub OpenDataFile(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenDataFile(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_File_Load.Click
         Dim Strng As String
         Dim FileReader As System.IO.StreamReader
 
@@ -287,7 +287,7 @@ Partial Public NotInheritable Class ProbPlotFrm
         End With
     End Sub
 
-    Private Sub SaveDataFile(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SaveDataFile(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_File_Save.Click
         Dim FileWriter As System.IO.StreamWriter
 
         Dim SaveDialog1 As New SaveFileDialog
@@ -314,7 +314,7 @@ Partial Public NotInheritable Class ProbPlotFrm
         End With
     End Sub
 
-    Private Sub ConfirmClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ConfirmClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_OK.Click, Menu_File_OK.Click
         ' _flagOne is False only on this path, and only here is InString replaced with the
         ' serialized settings.
         _flagOne = False
@@ -322,7 +322,7 @@ Partial Public NotInheritable Class ProbPlotFrm
         Close()
     End Sub
 
-    Private Sub CancelClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CancelClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_Cancel.Click, Menu_File_Cancel.Click
         ' Cancel leaves InString as it was, so edits made in the dialog are not passed back.
         _flagOne = True
         Close()

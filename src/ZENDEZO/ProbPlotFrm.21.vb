@@ -278,20 +278,20 @@ Partial Public NotInheritable Class ProbPlotFrm
 
     End Function
 
-    Private Sub OnEnableClicked(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnEnableClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles HoverButton.MouseEnter
 
         Call ChartHelpers.ApplyToggleButtonStyle(True, HoverButton)
 
     End Sub
 
 
-    Private Sub OnDisableClicked(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnDisableClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles HoverButton.MouseLeave
 
         Call ChartHelpers.ApplyToggleButtonStyle(False, HoverButton)
 
     End Sub
 
-    Private Sub OnLayoutMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnLayoutMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles HoverButton.MouseDown
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
 
@@ -301,7 +301,7 @@ Partial Public NotInheritable Class ProbPlotFrm
 
     End Sub
 
-    Private Sub OnKeyDownActivate(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnKeyDownActivate(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles HoverButton.KeyDown
 
         If e.KeyData = Windows.Forms.Keys.Space Or e.KeyData = Windows.Forms.Keys.Return Then
             ' Space and Return act like a left click, so the layout toggle works from the
@@ -337,7 +337,7 @@ Partial Public NotInheritable Class ProbPlotFrm
 
     End Sub
 
-    Private Sub OnPictureCheckChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnPictureCheckChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShowGridCheck.CheckedChanged
 
         ' The picture display changes only while _flagThree is True.
         If _flagThree Then

@@ -157,7 +157,7 @@ Partial Public NotInheritable Class ProbPlotFrm
     End If
   End Sub
 
-  Private Sub OnSplitterMoved(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.SplitterEventArgs)
+  Private Sub OnSplitterMoved(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.SplitterEventArgs) Handles MainSplitter.SplitterMoved
     If _flagThree Then
       ' MainSplitter may not go past _counter18 (the scaled 605 set on first load). The clamped
       ' value is kept in _counter17 so OnResizeLayout can reapply it.

@@ -2128,7 +2128,7 @@ Partial Class ProbPlotFrm
         Me.panelSLabelButtons = New RenlevoControls.PanelNC()
         Me.PanelSymbols = New RenlevoControls.PanelNC()
         Me.PicBox = New RenlevoControls.PictureBoxNC()
-        Me.PictureBox01 = New System.Windows.Forms.PictureBox()
+        Me.PictureBox01 = New RenlevoControls.PictureBoxNC()
         Me.PlotButton01 = New RenlevoControls.ButtonNC()
         Me.PlotButton02 = New RenlevoControls.ButtonNC()
         Me.PlotButton03 = New RenlevoControls.ButtonNC()

@@ -197,7 +197,7 @@ Partial Public Class QCPlotFrm
 		
 	End Sub
 	
-	Private Sub RefreshPlot(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub RefreshPlot(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_File_New.Click
 		
 		System.Windows.Forms.Application.DoEvents()        'Repaint the screen.
 		Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -229,7 +229,7 @@ Partial Public Class QCPlotFrm
 		
 	End Sub
 	
-	Private Sub OpenDataFile(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub OpenDataFile(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_File_Load.Click
 		
 		Dim shotdlg As System.Windows.Forms.OpenFileDialog
 		shotdlg = New System.Windows.Forms.OpenFileDialog()
@@ -264,7 +264,7 @@ Partial Public Class QCPlotFrm
 		
 	End Sub
 	
-	Private Sub SaveDataFile(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub SaveDataFile(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_File_Save.Click
 		
 		Dim shotdlg As System.Windows.Forms.SaveFileDialog
 		shotdlg = New System.Windows.Forms.SaveFileDialog()
@@ -298,7 +298,7 @@ Partial Public Class QCPlotFrm
 	''' OK copies the serialized settings back to PlotInput.InString and leaves _hasChanges False.
 	''' Cancel sets it True and leaves InString as it was, so the caller can tell the two apart.
 	''' </summary>
-	Private Sub OkButtonClick(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub OkButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_OK.Click, Menu_File_OK.Click
 		
 		_hasChanges = False
 		PlotInput.InString = Plot.Serialize()
@@ -306,7 +306,7 @@ Partial Public Class QCPlotFrm
 		
 	End Sub
 	
-	Private Sub CancelButtonClick(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub CancelButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_Cancel.Click, Menu_File_Cancel.Click
 		
 		_hasChanges = True
 		Close()

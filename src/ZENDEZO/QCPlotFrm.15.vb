@@ -222,7 +222,7 @@ Partial Public NotInheritable Class QCPlotFrm
     End Sub
 
 
-    Private Sub HandleLineWidthMenuClick(sender As Object, e As EventArgs)
+    Private Sub HandleLineWidthMenuClick(sender As Object, e As EventArgs) Handles TMS6_1.Click, TMS6_2.Click, TMS6_3.Click, TMS6_4.Click, TMS6_5.Click, TMS6_6.Click, TMS6_7.Click, TMS6_8.Click, TMS6_9.Click, TMS6_10.Click, TMS6_11.Click
         ' SourceControl is the control that opened the menu, so one quick-pick menu can fill any
         ' number box it is attached to. The cast fails if the menu is opened from anything other
         ' than a NumericUpDown.
@@ -234,7 +234,7 @@ Partial Public NotInheritable Class QCPlotFrm
         num.Value = CInt(CType(sender, ToolStripMenuItem).Text)
     End Sub
 
-    Private Sub HandleMarkerSizeMenuClick(sender As Object, e As EventArgs)
+    Private Sub HandleMarkerSizeMenuClick(sender As Object, e As EventArgs) Handles TSM2_1.Click, TSM2_2.Click, TSM2_3.Click, TSM2_4.Click, TSM2_5.Click, TSM2_6.Click, TSM2_7.Click, TSM2_8.Click, TSM2_9.Click, TSM2_10.Click, TSM2_11.Click
         Dim cln As ContextMenuStrip = CType(CType(sender, ToolStripMenuItem).Owner, ContextMenuStrip)
         Dim num As System.Windows.Forms.NumericUpDown = CType(cln.SourceControl, System.Windows.Forms.NumericUpDown)
 

@@ -173,21 +173,21 @@ Partial Public NotInheritable Class QCPlotFrm
         End If
     End Function
 
-    Private Sub OnSelectAllClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnSelectAllClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonDone.MouseEnter
         ChartHelpers.ApplyToggleButtonStyle(True, ButtonDone)
     End Sub
 
-    Private Sub OnDeselectAllClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnDeselectAllClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonDone.MouseLeave
         ChartHelpers.ApplyToggleButtonStyle(False, ButtonDone)
     End Sub
 
-    Private Sub ToggleSelection(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ToggleSelection(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonDone.MouseDown
         If e.Button = MouseButtons.Left Then
             ChartHelpers.TogglePanelCollapse(GlobalSettings.PlotWidth = 0, ButtonDone, PanelZoomMain, PanelZoomOuter, SplitContainerGraphicsMain)
         End If
     End Sub
 
-    Private Overloads Sub OnKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Overloads Sub OnKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ButtonDone.KeyDown
         ' Space and Enter act as a left click on the toggle.
         If e.KeyData = Keys.Space Or e.KeyData = Keys.Enter Then
             ToggleSelection(sender, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
@@ -212,19 +212,19 @@ Partial Public NotInheritable Class QCPlotFrm
         CType(ButtonCancel, Button).PerformClick()
     End Sub
 
-    Private Sub OnPictureCheckChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnPictureCheckChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles NoUIChkBx.CheckedChanged
         ' Changes made before _initialized is set are ignored.
         If _initialized Then
-            Dim chkd As Boolean = CType(CheckBoxShowAll, CheckBox).Checked
-            ChartHelpers.ApplyPictureDisplayMode(chkd, PictureBoxShow, 0)
+            Dim chkd As Boolean = CType(NoUIChkBx, CheckBox).Checked
+            ChartHelpers.ApplyPictureDisplayMode(chkd, PictureBox, 0)
         End If
     End Sub
 
-    Private Sub OnHelpClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnHelpClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button47.Click
         ResourceParser.LoadTextEntries()
     End Sub
 
-    Private Sub OnGraphicsTypeChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnGraphicsTypeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox52.CheckedChanged
         ' Types 0 and 1 set the printing flag and type 2 sets the saved flag; any other type
         ' leaves both as they are.
         Select Case PlotInput.SPL.GraphicsInitType

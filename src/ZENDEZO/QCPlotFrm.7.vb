@@ -12,7 +12,7 @@ Partial Public NotInheritable Class QCPlotFrm
         Button47.Visible = GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test
         NoUIChkBx.Checked = GlobalSettings.ShowLegend
         Dim bytes As Boolean = GlobalSettings.ShowLegend
-        ChartHelpers.ApplyPictureDisplayMode(bytes, CovarianceBoxPB, 0)
+        ChartHelpers.ApplyPictureDisplayMode(bytes, PictureBox, 0)
         CurveFitting.AddVideoMenuItems(PlotPanel, OrangeButton2, UndoMenuItem)
         UpdateActiveLineControls()
         ' Case 0 uses defaults only. Cases 1 and 2 parse InString. Case 2 skips FillPlotData and
@@ -117,7 +117,7 @@ Partial Public NotInheritable Class QCPlotFrm
         _selectedTabButton.Focus()
         AppHost.Forms.InformationFrm.ShowInformation(PlotInput.SPL.GraphicsInitType, Me)
     End Sub
-    Private Sub HandleSplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs)
+    Private Sub HandleSplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs) Handles OuterSplitContainer.SplitterMoved
         'if opening form or splitter distance hasn't been set yet, exit
         If Not _initialized Then Exit Sub
 

@@ -220,7 +220,7 @@ Partial Public NotInheritable Class RosePlotFrm
 
     End Sub
 
-    Private Sub HandleRefreshClick(ByVal Obj As Object, ByVal e As EventArgs)
+    Private Sub HandleRefreshClick(ByVal Obj As Object, ByVal e As EventArgs) Handles Menu_File_New.Click
 
         ' Pending window messages are processed before the wait cursor is set.
         Application.DoEvents()
@@ -245,7 +245,7 @@ Partial Public NotInheritable Class RosePlotFrm
 
     End Sub
 
-    Private Sub HandleOpenFileClick(ByVal Obj As Object, ByVal e As EventArgs)
+    Private Sub HandleOpenFileClick(ByVal Obj As Object, ByVal e As EventArgs) Handles Menu_File_Load.Click
 
         Dim Buffer As String
         Dim Dialog As New OpenFileDialog
@@ -276,7 +276,7 @@ Partial Public NotInheritable Class RosePlotFrm
 
     End Sub
 
-    Private Sub HandleSaveFileClick(ByVal Obj As Object, ByVal e As EventArgs)
+    Private Sub HandleSaveFileClick(ByVal Obj As Object, ByVal e As EventArgs) Handles Menu_File_Save.Click
 
         Dim Dialog As New SaveFileDialog
         Dim Writer As StreamWriter
@@ -302,7 +302,7 @@ Partial Public NotInheritable Class RosePlotFrm
         End With
     End Sub
 
-    Private Sub HandleOkClick(ByVal Obj As Object, ByVal e As EventArgs)
+    Private Sub HandleOkClick(ByVal Obj As Object, ByVal e As EventArgs) Handles Btn_OK.Click, Menu_File_OK.Click
 
         ' RosePlotFlag False means accepted; Cancel sets it True. Only OK writes the serialized
         ' settings back to Input.InString.
@@ -312,20 +312,20 @@ Partial Public NotInheritable Class RosePlotFrm
 
     End Sub
 
-    Private Sub HandleCancelClick(ByVal Obj As Object, ByVal e As EventArgs)
+    Private Sub HandleCancelClick(ByVal Obj As Object, ByVal e As EventArgs) Handles Btn_Cancel.Click, Menu_File_Cancel.Click
         ' Input.InString is left as it was.
         RosePlotFlag = True
         Me.Close()
     End Sub
 
-    Private Sub HandleHelpClick(sender As Object, e As EventArgs)
+    Private Sub HandleHelpClick(sender As Object, e As EventArgs) Handles Menu_Help_Plot.Click
 
         Const ctlName As String = "Rose Plot"
         HelpLauncher.OpenHelpTopic(ctlName, 0)
 
     End Sub
 
-    Private Sub HandleHelpLinkClick(sender As Object, e As EventArgs)
+    Private Sub HandleHelpLinkClick(sender As Object, e As EventArgs) Handles Menu_Help_CommonComponents.Click
 
         ' This link opens a different help topic from the Help button.
         Const ctlName As String = "Rose Plot-1"

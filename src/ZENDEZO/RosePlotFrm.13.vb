@@ -289,7 +289,7 @@ Partial Public NotInheritable Class RosePlotFrm
 
    End Sub
 
-   Private Sub OnNumericMenuItemClick(sender As Object, e As EventArgs)
+   Private Sub OnNumericMenuItemClick(sender As Object, e As EventArgs) Handles TMS6_1.Click, TMS6_2.Click, TMS6_3.Click, TMS6_4.Click, TMS6_5.Click, TMS6_6.Click, TMS6_7.Click, TMS6_8.Click, TMS6_9.Click, TMS6_10.Click, TMS6_11.Click
       Dim tsmi As ToolStripMenuItem
       Dim cms As ContextMenuStrip
       Dim cb As NumericUpDown
@@ -305,7 +305,7 @@ Partial Public NotInheritable Class RosePlotFrm
       cb.Value = CType(tsmi.Text, Integer)
    End Sub
 
-   Private Sub OnNumericMenuItemSelected(sender As Object, e As EventArgs)
+   Private Sub OnNumericMenuItemSelected(sender As Object, e As EventArgs) Handles TSM2_1.Click, TSM2_2.Click, TSM2_3.Click, TSM2_4.Click, TSM2_5.Click, TSM2_6.Click, TSM2_7.Click, TSM2_8.Click, TSM2_9.Click, TSM2_10.Click, TSM2_11.Click
       Dim tsmi As ToolStripMenuItem
       Dim cms As ContextMenuStrip
       Dim cb As NumericUpDown

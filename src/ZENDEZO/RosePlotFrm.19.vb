@@ -73,7 +73,7 @@ Partial Public NotInheritable Class RosePlotFrm
 
 #Region "World"
 
-	Private Sub PlotDoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+	Private Sub PlotDoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles PlotWorker.DoWork
 		'Thread: Does all the actual Graphics Loading in the background...'
 
 		Dim Ex As LegendStructures.RosePlotInType
@@ -89,7 +89,7 @@ Partial Public NotInheritable Class RosePlotFrm
 
 	End Sub
 
-	Private Sub PlotCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+	Private Sub PlotCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles PlotWorker.RunWorkerCompleted
 		'Thread: Update Form when Graphics changed in the back ground...'
 		'This runs on the FORM's thread and therefore can modify the forms objects...  
 

@@ -50,7 +50,7 @@ Partial Public NotInheritable Class RosePlotFrm
     End If
   End Sub
 
-	Private Sub OnSplitterMoved(ByVal Sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs)
+	Private Sub OnSplitterMoved(ByVal Sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs) Handles MainSplitContainer.SplitterMoved
 
 		' Moves before _handlersActive is set are neither clamped nor recorded.
 		If Not _handlersActive Then

@@ -2005,9 +2005,10 @@ Partial NotInheritable Class RosePlotFrm
         Me.PanelSlot49 = New RenlevoControls.PanelNC()
         Me.PanelSlot51 = New RenlevoControls.PanelNC()
         Me.PlotButton = New RenlevoControls.ButtonOrange()
-        Me.PlotPictureBox = New System.Windows.Forms.PictureBox()
+        Me.PlotPictureBox = New RenlevoControls.PictureBoxNC()
         Me.PlotTypeCombo = New RenlevoControls.ComboBoxNC()
         Me.PlotWorker = New System.ComponentModel.BackgroundWorker()
+        Me.PlotWorker.WorkerSupportsCancellation = True
         Me.PrintButton = New RenlevoControls.ButtonNC()
         Me.PrintButton2 = New RenlevoControls.ButtonNC()
         Me.RadioButton01 = New RenlevoControls.RadioButtonNC()
@@ -5565,6 +5566,8 @@ Partial NotInheritable Class RosePlotFrm
         Me.menuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File, Me.AboutMenuItem})
         Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_New, Me.Menu_File_Load, Me.Menu_File_Save, Me.Menu_File_OK, Me.Menu_File_Cancel})
         Me.AboutMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Help_Plot, Me.Menu_Help_CommonComponents})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TMS6_1, Me.TMS6_2, Me.TMS6_3, Me.TMS6_4, Me.TMS6_5, Me.TMS6_6, Me.TMS6_7, Me.TMS6_8, Me.TMS6_9, Me.TMS6_10, Me.TMS6_11})
+        Me.ContextMenuStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TSM2_1, Me.TSM2_2, Me.TSM2_3, Me.TSM2_4, Me.TSM2_5, Me.TSM2_6, Me.TSM2_7, Me.TSM2_8, Me.TSM2_9, Me.TSM2_10, Me.TSM2_11})
         Me.ResumeLayout(False)
 
     End Sub

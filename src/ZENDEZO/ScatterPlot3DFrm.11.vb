@@ -108,12 +108,12 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
     ''' "2.5" gives 2. Setting Value outside the control's Minimum and Maximum throws
     ''' ArgumentOutOfRangeException. The menu must have been opened from a NumericUpDown.
     ''' </summary>
-    Private Sub OnMenuItemValueSelected(sender As Object, e As EventArgs)
+    Private Sub OnMenuItemValueSelected(sender As Object, e As EventArgs) Handles TMS6_1.Click, TMS6_2.Click, TMS6_3.Click, TMS6_4.Click, TMS6_5.Click, TMS6_6.Click, TMS6_7.Click, TMS6_8.Click, TMS6_9.Click, TMS6_10.Click, TMS6_11.Click
         Dim CMS As System.Windows.Forms.ContextMenuStrip = CType(CType(sender, System.Windows.Forms.ToolStripMenuItem).Owner, System.Windows.Forms.ContextMenuStrip)
         Dim Col As System.Windows.Forms.NumericUpDown = CType(CMS.SourceControl, System.Windows.Forms.NumericUpDown)
         Col.Value = CInt(CType(sender, System.Windows.Forms.ToolStripMenuItem).Text)
     End Sub
-    Private Sub OnMenuItemValueChosen(sender As Object, e As EventArgs)
+    Private Sub OnMenuItemValueChosen(sender As Object, e As EventArgs) Handles TSM2_1.Click, TSM2_2.Click, TSM2_3.Click, TSM2_4.Click, TSM2_5.Click, TSM2_6.Click, TSM2_7.Click, TSM2_8.Click, TSM2_9.Click, TSM2_10.Click, TSM2_11.Click
         Dim CMS As System.Windows.Forms.ContextMenuStrip = CType(CType(sender, System.Windows.Forms.ToolStripMenuItem).Owner, System.Windows.Forms.ContextMenuStrip)
         Dim Col As System.Windows.Forms.NumericUpDown = CType(CMS.SourceControl, System.Windows.Forms.NumericUpDown)
         Col.Value = CInt(CType(sender, System.Windows.Forms.ToolStripMenuItem).Text)

@@ -1974,8 +1974,8 @@ Namespace ZENDEZO
             ' then written back through their setters.
             Dim isCollapsed As Boolean = GlobalSettings.PlotWidth = 1
             btn = GetResetButton()
-            Dim curvedPanel As Panel = CurvedPanel
-            Dim sidePanel As Panel = SidePanel
+            Dim curvedPanel As Panel = Me.CurvedPanel
+            Dim sidePanel As Panel = Me.SidePanel
             Dim mainSplit As SplitContainer = GetMainSplitContainer()
             ChartHelpers.TogglePanelCollapse(isCollapsed, btn, curvedPanel, sidePanel, mainSplit)
             MainSplitContainer = mainSplit

@@ -78,7 +78,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 		
 	End Sub
 	
-    Private Sub OnChartMouseUp(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnChartMouseUp(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Chart1.MouseDown
         
         ' A left button release only syncs the spinners, and only in RadioButton2 mode; any other
         ' button sets the cursor for the element under the mouse.
@@ -123,7 +123,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 		
 	End Sub
 	
-	Private Sub OnGraphicsInitTypeChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OnGraphicsInitTypeChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckBox6.CheckedChanged
 		
         ' Types 0 and 1 tie CheckBox6 to IsPrinting, type 2 to IsSaved; any other value changes
         ' nothing.

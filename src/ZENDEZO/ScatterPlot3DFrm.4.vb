@@ -131,8 +131,8 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
         ChartHelpers.ApplyChartDock(GlobalSettings.ShowYAxis, chart, False, 0)
         Chart1 = chart
 
-        Dim legendPanel As Panel = LegendPanel
-        Dim orangeButton As RenlevoControls.ButtonOrange = OrangeButton
+        Dim legendPanel As Panel = Me.LegendPanel
+        Dim orangeButton As RenlevoControls.ButtonOrange = Me.OrangeButton
         Dim menuItem As ToolStripMenuItem = MenuItem1
         CurveFitting.AddVideoMenuItems(legendPanel, orangeButton, menuItem)
         MenuItem1 = menuItem
@@ -211,7 +211,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
         MainSplitContainer = g
     End Sub
 
-    Private Sub OnSplitterMoved(d As System.Object, e As System.Windows.Forms.SplitterEventArgs)
+    Private Sub OnSplitterMoved(d As System.Object, e As System.Windows.Forms.SplitterEventArgs) Handles MainSplitter.SplitterMoved
         ' Splitter moves are ignored until the first Load has finished, because _isInitialized is
         ' set only at its end.
         If _isInitialized And (Not _flag6) Then

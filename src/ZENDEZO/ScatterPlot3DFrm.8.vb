@@ -206,7 +206,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 
 	End Sub
 
-	Private Sub RefreshPlot(d As Object, e As EventArgs)
+	Private Sub RefreshPlot(d As Object, e As EventArgs) Handles Menu_File_New.Click
 		Application.DoEvents()
 		Cursor.Current = Cursors.WaitCursor
 		' Subtype, axis labels and min/max deltas are set before PlotPlot draws from them.
@@ -222,7 +222,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 		RedrawChart(False)
 	End Sub
 
-	Private Sub OpenDataFile(d As Object, e As EventArgs)
+	Private Sub OpenDataFile(d As Object, e As EventArgs) Handles Menu_File_Load.Click
 		Dim OpenFileDialog1 As New OpenFileDialog
 		Dim sr As StreamReader
 		Dim i As String

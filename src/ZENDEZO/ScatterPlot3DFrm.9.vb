@@ -28,7 +28,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 	End Sub
 
 
-	Private Sub OkClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OkClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Btn_OK.Click, Menu_File_OK.Click
 		' The caller reads _flag1 after Close to tell OK from Cancel. Closing the window another
 		' way leaves it unchanged.
 		_flag1 = False
@@ -38,13 +38,13 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 	End Sub
 
 
-	Private Sub CancelClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub CancelClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Cancel.Click, Menu_File_Cancel.Click
 		_flag1 = True
 		Me.Close()
 	End Sub
 
 
-	Private Sub OpenHelpClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub OpenHelpClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Menu_Help_Plot.Click
 		Dim helpString As String = StringTable.ReadString(158889)
 		Dim rootDir As Integer = 0
 		HelpLauncher.OpenHelpTopic(helpString, rootDir)

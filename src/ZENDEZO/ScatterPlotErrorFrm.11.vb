@@ -213,7 +213,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
         End With
     End Sub
 
-    Private Sub RefreshPlotClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RefreshPlotClick(ByVal sender As Object, ByVal e As EventArgs) Handles Menu_File_New.Click
         ' Pending messages are handled first so the window is up to date before the wait cursor
         ' appears.
         System.Windows.Forms.Application.DoEvents()
@@ -284,7 +284,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
     End Sub
 
 #Disable Warning IDE1006 ' Naming Styles
-    Private Sub OkClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OkClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_OK.Click, Menu_File_OK.Click
 #Enable Warning IDE1006 ' Naming Styles
         _dialogAccepted = False
         ' Only this path writes the edited settings back into ScatterPlotIn.InString. Cancel
@@ -294,7 +294,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
     End Sub
 
 #Disable Warning IDE1006 ' Naming Styles
-    Private Sub CancelClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CancelClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Btn_Cancel.Click, Menu_File_Cancel.Click
 #Enable Warning IDE1006 ' Naming Styles
         _dialogAccepted = True
         Me.Close()

@@ -86,7 +86,7 @@ Partial Public Class ScatterPlotErrorFrm
         PlotRenderer3.LoadExtendedButtons(obj)
     End Sub
 
-    Private Sub OnMenuValueSelected(d As Object, e As EventArgs)
+    Private Sub OnMenuValueSelected(d As Object, e As EventArgs) Handles TMS6_1.Click, TMS6_2.Click, TMS6_3.Click, TMS6_4.Click, TMS6_5.Click, TMS6_6.Click, TMS6_7.Click, TMS6_8.Click, TMS6_9.Click, TMS6_10.Click, TMS6_11.Click
         ' The menu item's owner must be a ContextMenuStrip opened from a NumericUpDown; any other
         ' source control makes the cast throw.
         Dim owner As ContextMenuStrip = CType(CType(d, ToolStripMenuItem).Owner, ContextMenuStrip)
@@ -95,7 +95,7 @@ Partial Public Class ScatterPlotErrorFrm
         num.Value() = CType(CType(d, ToolStripMenuItem).Text, Integer)
     End Sub
 
-    Private Sub OnMenuValueChosen(d As Object, e As EventArgs)
+    Private Sub OnMenuValueChosen(d As Object, e As EventArgs) Handles TSM2_1.Click, TSM2_2.Click, TSM2_3.Click, TSM2_4.Click, TSM2_5.Click, TSM2_6.Click, TSM2_7.Click, TSM2_8.Click, TSM2_9.Click, TSM2_10.Click, TSM2_11.Click
         Dim owner As ContextMenuStrip = CType(CType(d, ToolStripMenuItem).Owner, ContextMenuStrip)
         Dim num As NumericUpDown = CType(owner.SourceControl, NumericUpDown)
         num.Value() = CType(CType(d, ToolStripMenuItem).Text, Integer)

@@ -159,7 +159,7 @@ Partial NotInheritable Class ScatterPlotErrorFrm
 
 #Region " Background Worker do Work Method"
 
-   Private Sub PlotWorkerDoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
+   Private Sub PlotWorkerDoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker01.DoWork
 
       Dim x1 As ScatterPlotInType
       Dim x2 As ScatterPlotType
@@ -185,7 +185,7 @@ Partial NotInheritable Class ScatterPlotErrorFrm
 
 #Region " Background Worker RunWorkCompleted Event"
 
-   Private Sub PlotWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
+   Private Sub PlotWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker01.RunWorkerCompleted
 
       ' A cancelled run neither loads the image nor counts as completed.
       If e.Cancelled = True Then

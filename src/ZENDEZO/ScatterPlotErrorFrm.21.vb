@@ -213,7 +213,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
     End Sub
 
 
-    Private Sub OnHelpClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnHelpClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button44.Click
 
         ResourceParser.LoadTextEntries()
 

@@ -150,7 +150,7 @@ Namespace ZENDEZO
         Dim bvar As Boolean = _activeOrangeButton.Focus
         AppHost.Forms.InformationFrm.ShowInformation(ScatterPlotIn.ScatterParms.GraphicsInitType, Me)
     End Sub
-    Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs)
+    Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs) Handles MainSplitter.SplitterMoved
         If _isLoaded Then
             ' The main splitter cannot be dragged past the distance set on first load. The value
             ' it settles on becomes the one restored on resize.

@@ -2463,6 +2463,7 @@ Partial Class ScatterPlotErrorFrm
         Me.ApplyButton = New RenlevoControls.ButtonOrange()
         Me.AutoScaleCheckBox = New RenlevoControls.CheckBoxNC()
         Me.BackgroundWorker01 = New System.ComponentModel.BackgroundWorker()
+        Me.BackgroundWorker01.WorkerSupportsCancellation = True
         Me.BottomBorderPanel = New RenlevoControls.PanelNC()
         Me.BrowseButton = New RenlevoControls.ButtonNC()
         Me.Button01 = New RenlevoControls.ButtonNC()
@@ -8134,6 +8135,8 @@ Partial Class ScatterPlotErrorFrm
         Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File, Me.MenuItem1})
         Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_New, Me.Menu_File_Load, Me.Menu_File_Save, Me.Menu_File_OK, Me.Menu_File_Cancel})
         Me.MenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_Help_Plot, Me.Menu_Help_CommonComponents})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TMS6_1, Me.TMS6_2, Me.TMS6_3, Me.TMS6_4, Me.TMS6_5, Me.TMS6_6, Me.TMS6_7, Me.TMS6_8, Me.TMS6_9, Me.TMS6_10, Me.TMS6_11})
+        Me.ContextMenuStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TSM2_1, Me.TSM2_2, Me.TSM2_3, Me.TSM2_4, Me.TSM2_5, Me.TSM2_6, Me.TSM2_7, Me.TSM2_8, Me.TSM2_9, Me.TSM2_10, Me.TSM2_11})
         Me.ResumeLayout(False)
 
     End Sub

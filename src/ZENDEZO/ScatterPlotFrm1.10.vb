@@ -234,7 +234,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
     Call PlotRenderer3.LoadExtendedButtons(Selected)
   End Sub
 
-  Private Sub SetUpDownFromMenuItem(sender As Object, e As EventArgs)
+  Private Sub SetUpDownFromMenuItem(sender As Object, e As EventArgs) Handles TMS6_1.Click, TMS6_2.Click, TMS6_3.Click, TMS6_4.Click, TMS6_5.Click, TMS6_6.Click, TMS6_7.Click, TMS6_8.Click, TMS6_9.Click, TMS6_10.Click, TMS6_11.Click
 
     Dim menuItem As System.Windows.Forms.ToolStripMenuItem = sender
     ' The item must sit directly on a ContextMenuStrip. An item in a submenu has a different
@@ -249,7 +249,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 
   End Sub
 
-  Private Sub SetUpDownFromMenuText(sender As Object, e As EventArgs)
+  Private Sub SetUpDownFromMenuText(sender As Object, e As EventArgs) Handles TSM2_1.Click, TSM2_2.Click, TSM2_3.Click, TSM2_4.Click, TSM2_5.Click, TSM2_6.Click, TSM2_7.Click, TSM2_8.Click, TSM2_9.Click, TSM2_10.Click, TSM2_11.Click
 
     Dim menuItem As System.Windows.Forms.ToolStripMenuItem = sender
     Dim parent As ContextMenuStrip = menuItem.Owner

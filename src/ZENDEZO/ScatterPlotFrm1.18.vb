@@ -182,7 +182,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 
     End Sub
 
-    Private Sub OnDisplayClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnDisplayClick(ByVal sender As Object, ByVal e As EventArgs) Handles Btn_Detach.Click
 
         ' A zero PlotHeight is switched to 1 instead of opening the viewer. Either branch then
         ' stores PlotHeight and starts the redraw.
@@ -206,7 +206,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 
     End Sub
 
-    Private Sub OnPictureCheckChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnPictureCheckChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBoxNC6.CheckedChanged
 
         ' CheckedChanged events raised before _isInitialized is set are ignored.
         If _isInitialized Then

@@ -20,7 +20,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         ChartHelpers.ApplyPictureDisplayMode(showLegend, pictureBox, 0)
         PictureBoxNC1 = DirectCast(pictureBox, RenlevoControls.PictureBoxNC)
         Dim panel As Panel = SecondaryPanel
-        Dim orangeButton As RenlevoControls.ButtonOrange = OrangeButton
+        Dim orangeButton As RenlevoControls.ButtonOrange = Me.OrangeButton
         Dim menuItem As ToolStripMenuItem = FileMenuItem
         CurveFitting.AddVideoMenuItems(panel, orangeButton, menuItem)
         FileMenuItem2 = menuItem
@@ -250,7 +250,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
     End Sub
 
 
-    Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As SplitterEventArgs)
+    Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As SplitterEventArgs) Handles MainSplitter.SplitterMoved
 
         ' Moves are ignored until FormLoad has finished, so the distances FormLoad sets are not
         ' clamped or recorded here.

@@ -202,7 +202,7 @@ Namespace ZENDEZO
 
 		End Sub
 
-		Private Sub OnRedrawClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+		Private Sub OnRedrawClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Menu_File_New.Click
 			Application.DoEvents()
 			System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 			' Configure runs first, then the axis labels are copied, so the labels are set on the
@@ -218,7 +218,7 @@ Namespace ZENDEZO
 			System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 			StartBackgroundRedraw()
 		End Sub
-		Private Sub OnOpenDataClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+		Private Sub OnOpenDataClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Menu_File_Load.Click
 			Dim Fd As OpenFileDialog = New OpenFileDialog()
 			Dim MyStreamRead As System.IO.StreamReader
 			Dim parms As String

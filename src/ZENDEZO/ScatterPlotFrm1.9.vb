@@ -7,7 +7,7 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class ScatterPlotFrm1
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnOkClicked(ByVal ByEventSender As System.Object, ByVal ByEventArgs As System.EventArgs)
+    Private Sub OnOkClicked(ByVal ByEventSender As System.Object, ByVal ByEventArgs As System.EventArgs) Handles Btn_OK.Click, Menu_File_OK.Click
         ' False marks the dialog as accepted; callers read this flag after Close.
         _boolFieldA = False
         ' The settings string is written before Close so the caller sees it.
@@ -15,7 +15,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         Me.Close()
     End Sub
 
-    Private Sub OnCancelClicked(ByVal ByEventSender As System.Object, ByVal ByEventArgs As System.EventArgs)
+    Private Sub OnCancelClicked(ByVal ByEventSender As System.Object, ByVal ByEventArgs As System.EventArgs) Handles Btn_Cancel.Click, Menu_File_Cancel.Click
         ' True marks a cancel; InString is left as it was.
         _boolFieldA = True
         Me.Close()

@@ -197,7 +197,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 	''' Reset handler. The order matters: SetDefaults overwrites every change, then only the labels
 	''' are restored from the caller's record, then the subtype's own settings are applied on top.
 	''' </summary>
-	Private Sub RefreshPlot(ByVal d As Object, ByVal e As System.EventArgs)
+	Private Sub RefreshPlot(ByVal d As Object, ByVal e As System.EventArgs) Handles Menu_File_New.Click
 		' Lets pending window messages finish before the wait cursor is shown.
 		Application.DoEvents()
 		Cursor.Current = Cursors.WaitCursor
@@ -213,7 +213,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 		RefreshPlot(False)
 	End Sub
 
-	Private Sub OpenFileClick(ByVal d As Object, ByVal e As System.EventArgs)
+	Private Sub OpenFileClick(ByVal d As Object, ByVal e As System.EventArgs) Handles Menu_File_Load.Click
 		Dim GetFile As New OpenFileDialog
 		Dim FileReader As System.IO.StreamReader
 		Dim InString As String
@@ -241,7 +241,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 		End With
 	End Sub
 
-	Private Sub SaveFileClick(ByVal d As Object, ByVal e As System.EventArgs)
+	Private Sub SaveFileClick(ByVal d As Object, ByVal e As System.EventArgs) Handles Menu_File_Save.Click
 		Dim GetFile As New SaveFileDialog
 		Dim FileWriter As System.IO.StreamWriter
 		With GetFile
@@ -263,19 +263,19 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 		End With
 	End Sub
 
-	Private Sub OkClick(ByVal d As Object, ByVal e As System.EventArgs)
+	Private Sub OkClick(ByVal d As Object, ByVal e As System.EventArgs) Handles Btn_OK.Click, Menu_File_OK.Click
 		_isLoaded = False
 		' The caller's record gets the settings only on OK. Cancel leaves InString untouched.
 		InputModel.InString = SurfacePlot.SerializeToString
 		Me.Close()
 	End Sub
 
-	Private Sub CancelClick(ByVal d As Object, ByVal e As System.EventArgs)
+	Private Sub CancelClick(ByVal d As Object, ByVal e As System.EventArgs) Handles Btn_Cancel.Click, Menu_File_Cancel.Click
 		_isLoaded = True
 		Me.Close()
 	End Sub
 
-	Private Sub ShowGeneralHelp(ByVal d As Object, ByVal e As System.EventArgs)
+	Private Sub ShowGeneralHelp(ByVal d As Object, ByVal e As System.EventArgs) Handles Menu_Help_Plot.Click
 		Dim ID As String = StringTable.ReadString(158889)
 		HelpLauncher.OpenHelpTopic(ID, 0)
 	End Sub

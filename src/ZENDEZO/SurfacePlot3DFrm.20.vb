@@ -395,21 +395,21 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
     End Function
 
     ' Handles the expand button
-    Private Sub OnEnableClicked(sender As Object, e As System.EventArgs)
+    Private Sub OnEnableClicked(sender As Object, e As System.EventArgs) Handles Button102.MouseEnter
         Dim btn As Button = GetButton102()
         Reporting.ChartHelpers.ApplyToggleButtonStyle(True, btn)
         Button102 = CType(btn, RenlevoControls.ButtonNC)
     End Sub
 
     ' Handles the restore button
-    Private Sub OnDisableClicked(sender As Object, e As System.EventArgs)
+    Private Sub OnDisableClicked(sender As Object, e As System.EventArgs) Handles Button102.MouseLeave
         Dim btn As Button = GetButton102()
         Reporting.ChartHelpers.ApplyToggleButtonStyle(False, btn)
         Button102 = CType(btn, RenlevoControls.ButtonNC)
     End Sub
 
     'Handles the mouse down collapse (left arrow)
-    Private Sub ApplyLayoutOnMouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub ApplyLayoutOnMouseDown(sender As Object, e As MouseEventArgs) Handles Button102.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Left Then
 
             ' PlotWidth 0 is passed as IsLeft. Each control is written back through its setter
@@ -429,7 +429,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
     End Sub
 
     ' Handles the enter and space bar as mouse clicks
-    Private Sub OnKeyDownActivate(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnKeyDownActivate(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Button102.KeyDown
         ' KeyData includes modifier keys, so Shift+Enter or Ctrl+Space does not trigger the
         ' toggle.
         If e.KeyData = Keys.Space Or e.KeyData = Keys.Enter Then

@@ -37,7 +37,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         CType(ExportButton(), Button).PerformClick()
     End Sub
 
-    Private Sub RedrawPlot(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RedrawPlot(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox034.CheckedChanged
         ' Redraws are skipped entirely while _eventsEnabled is False.
         If _eventsEnabled = False Then Exit Sub
 
@@ -89,7 +89,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         ResourceParser.LoadTextEntries()
     End Sub
 
-    Private Sub StoreGraphicsOption(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub StoreGraphicsOption(ByVal sender As Object, ByVal e As System.EventArgs) Handles GridCheckBox.CheckedChanged
         ' GraphicsInitType 0 or 1 stores the grid box in IsPrinting, and 2 stores it in IsSaved.
         ' Any other value changes neither setting.
         Select Case InputModel.PlotParams.GraphicsInitType

@@ -26,7 +26,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 		Call AppHost.ActiveDataFactory.GetInformationFrm().ShowInformation(InputModel.PlotParams.GraphicsInitType, Me)
 	End Sub
 
-	Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs)
+	Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs) Handles MainSplitter.SplitterMoved
 		If _eventsEnabled And Not _isDirty Then
 			' Caps the divider at _splitterDistanceValue before saving, so the stored distance
 			' never exceeds that limit.

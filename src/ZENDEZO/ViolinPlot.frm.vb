@@ -213,7 +213,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
       End If
    End Sub
 
-   Private Sub OnRefreshClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+   Private Sub OnRefreshClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Menu_File_New.Click
 
       ' Pending messages are processed before the wait cursor is shown.
       System.Windows.Forms.Application.DoEvents()
@@ -232,7 +232,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
 
 
    '=======================Get Files And Transfer Proc===========================
-   Private Sub OnOpenDataClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+   Private Sub OnOpenDataClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Menu_File_Load.Click
 
       Dim OpenDialog As New System.Windows.Forms.OpenFileDialog
       Dim MyReader As System.IO.StreamReader

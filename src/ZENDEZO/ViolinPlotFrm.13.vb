@@ -4,7 +4,7 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class ViolinPlotFrm
     Inherits Form
 
-    Private Sub OnSaveClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles Menu_File_Save.Click
         Dim sfd1 As New SaveFileDialog
 
         With sfd1
@@ -29,14 +29,14 @@ Partial Public NotInheritable Class ViolinPlotFrm
             End If
         End With
     End Sub
-    Private Sub OnOkClick(sender As Object, e As EventArgs)
+    Private Sub OnOkClick(sender As Object, e As EventArgs) Handles Btn_OK.Click, Menu_File_OK.Click
         ' _isLoading False tells the caller that OK was pressed and InString holds the edited
         ' plot.
         _isLoading = False
         PlotInput.InString = _violinPlot.Serialize()
         Close()
     End Sub
-    Private Sub OnCancelClick(sender As Object, e As EventArgs)
+    Private Sub OnCancelClick(sender As Object, e As EventArgs) Handles Btn_Cancel.Click, Menu_File_Cancel.Click
         ' Cancel leaves PlotInput.InString untouched and sets _isLoading True.
         _isLoading = True
         Close()

@@ -21,9 +21,9 @@ Partial Public NotInheritable Class ViolinPlotFrm
         ' A PlotWidth of zero means the panel collapses. Any other value expands it.
         Dim collapse As Boolean = (GlobalSettings.PlotWidth = 0)
         Dim runButton As Button = GetRunButton()
-        Dim curvedPanel As Panel = CurvedPanel
-        Dim optionsPanel As Panel = OptionsPanel
-        Dim contentSplit As SplitContainer = ContentSplit
+        Dim curvedPanel As Panel = Me.CurvedPanel
+        Dim optionsPanel As Panel = Me.OptionsPanel
+        Dim contentSplit As SplitContainer = Me.ContentSplit
         ChartHelpers.TogglePanelCollapse(collapse, runButton, curvedPanel, optionsPanel, contentSplit)
         ' The helper works on base control types, so each control is cast back to the NC type its
         ' setter expects.
@@ -57,24 +57,24 @@ Partial Public NotInheritable Class ViolinPlotFrm
         RunPlotWorker()
 
     End Sub
-    Private Sub OnPictureCheckChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnPictureCheckChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShowLegendCheck.CheckedChanged
 
         ' Changes are ignored until _isReady is set, so the picture mode is not touched before
         ' then.
         If _isReady Then
             Dim showLegend As Boolean = ShowLegendCheck.Checked
-            Dim chartPicture As PictureBox = ChartPicture
+            Dim chartPicture As PictureBox = Me.ChartPicture
             ChartHelpers.ApplyPictureDisplayMode(showLegend, chartPicture, 0)
             ChartPicture = CType(chartPicture, PictureBoxNC)
         End If
 
     End Sub
-    Private Sub OnRefreshRequested(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnRefreshRequested(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button35.Click
 
         ResourceParser.LoadTextEntries()
 
     End Sub
-    Private Sub OnGraphicsInitTypeChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnGraphicsInitTypeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox26.CheckedChanged
 
         ' Types 0 and 1 store the box in IsPrinting and type 2 in IsSaved. Any other type changes
         ' neither.

@@ -164,7 +164,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
         AppHost.Forms.InformationFrm.ShowInformation(PlotInput.SPL.GraphicsInitType, Me)
     End Sub
 
-    Private Sub HandleSplitterMoved(ByVal sender As Object, ByVal e As SplitterEventArgs)
+    Private Sub HandleSplitterMoved(ByVal sender As Object, ByVal e As SplitterEventArgs) Handles MainSplitter.SplitterMoved
         If _isReady Then
             ' Stops the user from dragging the splitter past the limit set on first load.
             If MainSplitter.SplitterDistance > _lastIndex Then

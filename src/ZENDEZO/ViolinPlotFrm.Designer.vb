@@ -397,7 +397,7 @@ Partial Class ViolinPlotFrm
     Friend WithEvents ComboBoxNCSlot42 As RenlevoControls.ComboBoxNC
     Friend WithEvents ComboBoxSlot52 As RenlevoControls.ComboBoxNC
     Friend WithEvents ContentSplit As System.Windows.Forms.SplitContainer
-    Friend WithEvents CurvedPanel As RenlevoControls.PanelNC
+    Friend WithEvents CurvedPanel As RenlevoControls.PanelCurvedNC
     Friend WithEvents EighteenthRadioButton As RenlevoControls.RadioButtonNC
     Friend WithEvents EighthRadioButton As RenlevoControls.RadioButtonNC
     Friend WithEvents EleventhRadioButton As RenlevoControls.RadioButtonNC
@@ -1459,7 +1459,7 @@ Partial Class ViolinPlotFrm
         Me.CancelButton = New RenlevoControls.ButtonNC()
         Me.CaptionLabel = New RenlevoControls.LabelNC()
         Me.ChartPanel = New RenlevoControls.PanelNC()
-        Me.ChartPicture = New System.Windows.Forms.PictureBox()
+        Me.ChartPicture = New RenlevoControls.PictureBoxNC()
         Me.Check_BackgroundFill = New RenlevoControls.CheckBoxNC()
         Me.Check_BackgroundFrame = New RenlevoControls.CheckBoxNC()
         Me.Check_BottomLabel = New RenlevoControls.CheckBoxNC()
@@ -2014,7 +2014,7 @@ Partial Class ViolinPlotFrm
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip()
         Me.ContextMenuStrip2 = New System.Windows.Forms.ContextMenuStrip()
         Me.CopyPlotMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.CurvedPanel = New RenlevoControls.PanelNC()
+        Me.CurvedPanel = New RenlevoControls.PanelCurvedNC()
         Me.DataPanel = New RenlevoControls.PanelNC()
         Me.DetailPanel = New RenlevoControls.PanelNC()
         Me.DropDown_BinIntervalType = New RenlevoControls.ComboBoxNC()

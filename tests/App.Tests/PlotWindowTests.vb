@@ -2,10 +2,13 @@
 ''' The plot windows' controls, joined to their handlers as the program's designer joins them:
 ''' the odds ratio calculator (OddsRatioFrm) works out what is not entered as the user types, picks
 ''' a case or asks for the example values; each plot window's options-panel button lights up under
-''' the mouse, and pressing it (or Space on it) folds the options panel away and back; the detach
-''' button opens the plot's display window; the actual-size box unscales the picture; letting go
-''' of a dragged 3D chart shows its angles in the orientation boxes, and the display window's spin
-''' turns the view each tick; the double dendrogram's custom gradient range opens its limits.
+''' the mouse, and pressing it (or Space on it) folds the options panel away and back; Cancel (and
+''' the odds ratio and 3D display windows' close buttons) closes the window; the cancel-interactive
+''' box is kept for the procedure panel; the detach button opens the plot's display window; the
+''' actual-size box unscales the picture; the splitter stops at the distance the first Load kept;
+''' radio choices open the inputs they need; letting go of a dragged 3D chart, or pressing on it,
+''' shows its angles in the orientation boxes, and the display window's spin turns the view each
+''' tick; the double dendrogram's custom gradient range opens its limits.
 ''' </summary>
 Public Class PlotWindowTests
 
@@ -89,12 +92,16 @@ Public Class PlotWindowTests
         Dim rose As New ZENDEZO.RosePlotFrm, dendro As New ZENDEZO.DendroFrm
         Dim violin As New ZENDEZO.ViolinPlotFrm, scatter As New ZENDEZO.ScatterPlotFrm1
         Dim kmPlot As New ZENDEZO.KMPlotFrm, deming As New ZENDEZO.DemingRegPlotFrm
-        Dim boxPlot As New ZENDEZO.BoxPlotFrm
-        Dim forms() As Windows.Forms.Form = {histogram, scatterError, barChart, dblDendro, pie, cfPlot, scatter3D, pareto, rose, dendro, violin, scatter, kmPlot, deming, boxPlot}
+        Dim boxPlot As New ZENDEZO.BoxPlotFrm, forest As New ZENDEZO.ForestPlotFrm
+        Dim surface As New ZENDEZO.SurfacePlot3DFrm, prob As New ZENDEZO.ProbPlotFrm
+        Dim contour As New ZENDEZO.ContourPlotFrm, qcPlot As New ZENDEZO.QCPlotFrm
+        Dim mosaic As New ZENDEZO.MosaicPlotFrm, baPlot As New ZENDEZO.BAPlotFrm
+        Dim bars3D As New ZENDEZO.BarChart3DFrm, display As New ZENDEZO.MetaDisplay3DFrm
+        Dim forms() As Windows.Forms.Form = {histogram, scatterError, barChart, dblDendro, pie, cfPlot, scatter3D, pareto, rose, dendro, violin, scatter, kmPlot, deming, boxPlot, forest, surface, prob, contour, qcPlot, mosaic, baPlot, bars3D, display}
         Dim width As Integer = GlobalSettings.PlotWidth
         Try
             ' The button each window's code styles and folds the panel with.
-            Dim buttons() As Windows.Forms.Button = {histogram.PrimaryButton, scatterError.Button023, barChart.SaveButton, dblDendro.ActionButton, pie.ButtonSecond, cfPlot.ActionButton2, scatter3D.ResetButton, pareto.HelpButton, rose.OkButton, dendro.btnMax, violin.RunButton, scatter.ButtonNC2, kmPlot.ApplyButton, deming.Button32, boxPlot.RunButton}
+            Dim buttons() As Windows.Forms.Button = {histogram.PrimaryButton, scatterError.Button023, barChart.SaveButton, dblDendro.ActionButton, pie.ButtonSecond, cfPlot.ActionButton2, scatter3D.ResetButton, pareto.HelpButton, rose.OkButton, dendro.btnMax, violin.RunButton, scatter.ButtonNC2, kmPlot.ApplyButton, deming.Button32, boxPlot.RunButton, forest.Button02, surface.Button102, prob.HoverButton, contour.helpButton, qcPlot.ButtonDone, mosaic.FirstButton, baPlot.Button86}
             For Each button As Windows.Forms.Button In buttons
                 Raise(button, "OnMouseEnter", EventArgs.Empty)
                 Assert.Equal(light, button.ForeColor.ToArgb())
@@ -102,15 +109,27 @@ Public Class PlotWindowTests
                 Assert.Equal(dark, button.ForeColor.ToArgb())
             Next
 
-            ' In the pie chart window a left press folds the options panel (PlotWidth 0), Space
-            ' on the button opens it again.
-            GlobalSettings.PlotWidth = 1
-            Raise(pie.ButtonSecond, "OnMouseDown", New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
-            Assert.True(pie.SplitContainerFirst.Panel1Collapsed)
-            Assert.Equal(0, GlobalSettings.PlotWidth)
-            Raise(pie.ButtonSecond, "OnKeyDown", New Windows.Forms.KeyEventArgs(Windows.Forms.Keys.Space))
-            Assert.False(pie.SplitContainerFirst.Panel1Collapsed)
-            Assert.Equal(1, GlobalSettings.PlotWidth)
+            ' In each window a left press (a click in the histogram and violin windows) folds the
+            ' options panel (PlotWidth 0), Space on the button opens it again.
+            Dim presses(,) As Object = {{pie.ButtonSecond, pie.SplitContainerFirst}, {histogram.PrimaryButton, histogram.SplitContainer53}, {forest.Button02, forest.SplitContainer01}, {surface.Button102, surface.SplitContainer01}, {prob.HoverButton, prob.SplitContainer01}, {contour.helpButton, contour.MainSplitContainer}, {qcPlot.ButtonDone, qcPlot.SplitContainerGraphicsMain}, {mosaic.FirstButton, mosaic.SplitContainer}, {baPlot.Button86, baPlot.SplitContainer72}, {bars3D.ActionButton, bars3D.SplitContainer}, {pareto.HelpButton, pareto.MainSplit}, {violin.RunButton, violin.ContentSplit}, {kmPlot.ApplyButton, kmPlot.MainSplitContainer}}
+            For i As Integer = 0 To presses.GetLength(0) - 1
+                Dim splitter As Windows.Forms.SplitContainer = CType(presses(i, 1), Windows.Forms.SplitContainer)
+                Dim press As String = If(presses(i, 0) Is histogram.PrimaryButton OrElse presses(i, 0) Is violin.RunButton, "OnMouseClick", "OnMouseDown")
+                GlobalSettings.PlotWidth = 1
+                Raise(presses(i, 0), press, New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
+                Assert.True(splitter.Panel1Collapsed, "window " & i)
+                Assert.Equal(0, GlobalSettings.PlotWidth)
+                Raise(presses(i, 0), "OnKeyDown", New Windows.Forms.KeyEventArgs(Windows.Forms.Keys.Space))
+                Assert.False(splitter.Panel1Collapsed)
+                Assert.Equal(1, GlobalSettings.PlotWidth)
+            Next
+
+            ' The 3D display's top button folds its options away and opens them again.
+            Dim open As Boolean = display.MainTabs.Enabled
+            Raise(display.ActionButton2, "OnClick", EventArgs.Empty)
+            Assert.NotEqual(open, display.MainTabs.Enabled)
+            Raise(display.ActionButton2, "OnClick", EventArgs.Empty)
+            Assert.Equal(open, display.MainTabs.Enabled)
         Finally
             GlobalSettings.PlotWidth = width
             For Each frm As Windows.Forms.Form In forms
@@ -128,7 +147,12 @@ Public Class PlotWindowTests
         Dim pareto As New ZENDEZO.ParetoFrm, rose As New ZENDEZO.RosePlotFrm
         Dim dendro As New ZENDEZO.DendroFrm, violin As New ZENDEZO.ViolinPlotFrm
         Dim qcPlot As New ZENDEZO.QCPlotFrm, mosaic As New ZENDEZO.MosaicPlotFrm
-        Dim forms() As Windows.Forms.Form = {scatterError, dblDendro, cfPlot, probPlot, pareto, rose, dendro, violin, qcPlot, mosaic}
+        Dim histogram As New ZENDEZO.HistogramFrm, barChart As New ZENDEZO.BarChartFrm
+        Dim forest As New ZENDEZO.ForestPlotFrm, pie As New ZENDEZO.PieChartFrm
+        Dim contour As New ZENDEZO.ContourPlotFrm, scatter As New ZENDEZO.ScatterPlotFrm1
+        Dim kmPlot As New ZENDEZO.KMPlotFrm, deming As New ZENDEZO.DemingRegPlotFrm
+        Dim boxPlot As New ZENDEZO.BoxPlotFrm, baPlot As New ZENDEZO.BAPlotFrm
+        Dim forms() As Windows.Forms.Form = {scatterError, dblDendro, cfPlot, probPlot, pareto, rose, dendro, violin, qcPlot, mosaic, histogram, barChart, forest, pie, contour, scatter, kmPlot, deming, boxPlot, baPlot}
         Try
             ' The first click (PlotHeight 0) only asks for the window with the next picture.
             GlobalSettings.PlotHeight = 0
@@ -138,7 +162,7 @@ Public Class PlotWindowTests
             Assert.False(display.Visible)
 
             ' Once asked for, each window's button shows it.
-            Dim buttons() As Windows.Forms.Button = {scatterError.Btn_Detach, dblDendro.Btn_Detach, cfPlot.Btn_Detach, probPlot.Btn_Detach, pareto.Btn_Detach, rose.Btn_Detach, dendro.Btn_Detach, violin.Btn_Detach, qcPlot.Btn_Detach, mosaic.Btn_Detach}
+            Dim buttons() As Windows.Forms.Button = {scatterError.Btn_Detach, dblDendro.Btn_Detach, cfPlot.Btn_Detach, probPlot.Btn_Detach, pareto.Btn_Detach, rose.Btn_Detach, dendro.Btn_Detach, violin.Btn_Detach, qcPlot.Btn_Detach, mosaic.Btn_Detach, histogram.BtnDetach, barChart.Btn_Detach, forest.btnDetach, pie.Btn_Detach, contour.Btn_Detach, scatter.Btn_Detach, kmPlot.Btn_Detach, deming.Btn_Detach, boxPlot.Btn_Detach, baPlot.Btn_Detach}
             For i As Integer = 0 To buttons.Length - 1
                 display.Hide()
                 Raise(buttons(i), "OnClick", EventArgs.Empty)
@@ -155,27 +179,124 @@ Public Class PlotWindowTests
 
     <Fact>
     Public Sub ActualSizeBoxShowsThePictureUnscaled()
-        Dim showLegend As Boolean = GlobalSettings.ShowLegend
-        Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
-        Dim rose As New ZENDEZO.RosePlotFrm, scatterError As New ZENDEZO.ScatterPlotErrorFrm
+        Dim showLegend As Boolean = GlobalSettings.ShowLegend, showTicks As Boolean = GlobalSettings.ShowTicks
+        Dim showYAxis As Boolean = GlobalSettings.ShowYAxis
+        ' Each window, the flag its Load ends with (its controls are set up), its actual-size box
+        ' and the picture the box unscales.
+        Dim boxes(,) As String = {{"RosePlotFrm", "_handlersActive", "ShowValuesCheckBox", "PlotPictureBox"}, {"ScatterPlotErrorFrm", "_isLoaded", "CheckBox063", "PictureBox01"}, {"BarChartFrm", "_isLoaded", "ShowLegendCheckBox2", "LogoPictureBox"}, {"ForestPlotFrm", "_isInitialized2", "CheckBox04", "PictureBox01"}, {"DblDendroFrm", "_isInitialized", "OptionCheckBox", "PreviewPictureBox"}, {"PieChartFrm", "_isLoaded", "CheckBoxFifth", "PictureBoxFirst"}, {"CFPlotFrm", "_initialized", "OptionCheckBox4", "ImageBox1"}, {"ProbPlotFrm", "_flagThree", "ShowGridCheck", "PictureBox01"}, {"ParetoFrm", "_eventsWired", "OptionCheck", "PreviewPicture"}, {"DendroFrm", "_isInitialized", "tbLegend", "DendroPicture"}, {"HistogramFrm", "_boolSetting3", "ShowLabelsCheckBox", "ChartPictureBox"}, {"ContourPlotFrm", "_initialized", "ContoursCheckBox", "PreviewPictureBox"}, {"ViolinPlotFrm", "_isReady", "ShowLegendCheck", "ChartPicture"}, {"ScatterPlotFrm1", "_isInitialized", "CheckBoxNC6", "PictureBoxNC1"}, {"KMPlotFrm", "_isLoaded", "AutoScaleCheckBox", "PlotPictureBox"}, {"DemingRegPlotFrm", "_eventsEnabled", "CheckBox112", "PictureBox1"}, {"BoxPlotFrm", "_isReady", "ShowGridCheckBox", "PreviewPictureBox"}, {"QCPlotFrm", "_initialized", "NoUIChkBx", "PictureBox"}, {"MosaicPlotFrm", "_eventsEnabled", "SecondCheckBox", "PictureBox"}, {"BAPlotFrm", "_initialized", "CheckBox82", "PictureBox78"}}
+        Dim forms As New List(Of Windows.Forms.Form)
+        Dim display As New ZENDEZO.MetaDisplay3DFrm, surface As New ZENDEZO.SurfacePlot3DFrm
         Try
-            ' What each window's Load ends with: its controls are set up.
-            GetType(ZENDEZO.RosePlotFrm).GetField("_handlersActive", flags).SetValue(rose, True)
-            GetType(ZENDEZO.ScatterPlotErrorFrm).GetField("_isLoaded", flags).SetValue(scatterError, True)
-            Dim boxes() As Windows.Forms.CheckBox = {rose.ShowValuesCheckBox, scatterError.CheckBox063}
-            Dim pictures() As Windows.Forms.PictureBox = {rose.PlotPictureBox, scatterError.PictureBox01}
-            For i As Integer = 0 To 1
-                boxes(i).Checked = True
-                Assert.Equal(Windows.Forms.PictureBoxSizeMode.AutoSize, pictures(i).SizeMode)
-                Assert.Equal(Windows.Forms.DockStyle.None, pictures(i).Dock)
-                boxes(i).Checked = False
-                Assert.Equal(Windows.Forms.PictureBoxSizeMode.Zoom, pictures(i).SizeMode)
-                Assert.Equal(Windows.Forms.DockStyle.Fill, pictures(i).Dock)
+            For i As Integer = 0 To boxes.GetLength(0) - 1
+                Dim frm As Windows.Forms.Form = NewWindow(boxes(i, 0))
+                forms.Add(frm)
+                SetLoaded(frm, boxes(i, 1))
+                Dim box As Windows.Forms.CheckBox = CType(Member(frm, boxes(i, 2)), Windows.Forms.CheckBox)
+                Dim picture As Windows.Forms.PictureBox = CType(Member(frm, boxes(i, 3)), Windows.Forms.PictureBox)
+                box.Checked = True
+                Assert.Equal(Windows.Forms.PictureBoxSizeMode.AutoSize, picture.SizeMode)
+                Assert.Equal(Windows.Forms.DockStyle.None, picture.Dock)
+                Assert.True(GlobalSettings.ShowLegend, boxes(i, 0))
+                box.Checked = False
+                Assert.Equal(Windows.Forms.PictureBoxSizeMode.Zoom, picture.SizeMode)
+                Assert.Equal(Windows.Forms.DockStyle.Fill, picture.Dock)
             Next
+
+            ' The 3D surface window's box shows its chart unscaled.
+            SetLoaded(surface, "_eventsEnabled")
+            surface.CheckBox034.Checked = True
+            Assert.Equal(Windows.Forms.DockStyle.None, surface.ChartControl.Dock)
+            Assert.True(GlobalSettings.ShowYAxis)
+            surface.CheckBox034.Checked = False
+            Assert.Equal(Windows.Forms.DockStyle.Fill, surface.ChartControl.Dock)
+
+            ' The 3D display's box shows its chart at the plot's own size.
+            SetLoaded(display, "Initialized")
+            display.DisplayWidth = 300
+            display.DisplayHeight = 200
+            display.ModeCheckBox.Checked = True
+            Assert.Equal(Windows.Forms.DockStyle.None, display.ChartView.Dock)
+            Assert.Equal(New Size(300, 200), display.ChartView.Size)
+            Assert.True(GlobalSettings.ShowTicks)
+            display.ModeCheckBox.Checked = False
+            Assert.Equal(Windows.Forms.DockStyle.Fill, display.ChartView.Dock)
         Finally
             GlobalSettings.ShowLegend = showLegend
-            rose.Dispose()
-            scatterError.Dispose()
+            GlobalSettings.ShowTicks = showTicks
+            GlobalSettings.ShowYAxis = showYAxis
+            display.Dispose()
+            surface.Dispose()
+            For Each frm As Windows.Forms.Form In forms
+                frm.Dispose()
+            Next
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SplitterDragStopsAtTheFirstLoadDistance()
+        ' Each window, the flag its Load ends with, the distance its first Load keeps as the
+        ' limit, and the splitter between the options and the picture.
+        Dim splitters(,) As String = {{"ScatterPlotErrorFrm", "_isLoaded", "_splitterDistance", "MainSplitter"}, {"BarChartFrm", "_isLoaded", "_splitterDistance", "ChartSplitContainer"}, {"ForestPlotFrm", "_isInitialized2", "_maxValue", "MainSplitter"}, {"DblDendroFrm", "_isInitialized", "_splitterDistance", "MainSplitter"}, {"PieChartFrm", "_isLoaded", "_defaultSplitterDistance", "MainSplitContainer"}, {"CFPlotFrm", "_initialized", "_initialSplitterDistance", "MainSplitter"}, {"SurfacePlot3DFrm", "_eventsEnabled", "_splitterDistanceValue", "MainSplitter"}, {"ScatterPlot3DFrm", "_isInitialized", "_intValue22", "MainSplitter"}, {"ProbPlotFrm", "_flagThree", "_counter18", "MainSplitter"}, {"ParetoFrm", "_eventsWired", "_intValue15", "MainSplitter"}, {"RosePlotFrm", "_handlersActive", "_counterO", "MainSplitContainer"}, {"DendroFrm", "_isInitialized", "_dendroIndex2", "MainSplitter"}, {"HistogramFrm", "_boolSetting3", "_intSetting24", "MainSplitContainer"}, {"ContourPlotFrm", "_initialized", "_splitterDistance", "MainSplitter"}, {"ViolinPlotFrm", "_isReady", "_lastIndex", "MainSplitter"}, {"ScatterPlotFrm1", "_isInitialized", "_defaultSplitterDistance", "MainSplitter"}, {"KMPlotFrm", "_isLoaded", "DefaultSplitterDistance", "MainSplitter"}, {"DemingRegPlotFrm", "_eventsEnabled", "_defaultSplitterDistance", "MainSplitter"}, {"BarChart3DFrm", "_eventsWired", "_lastHeight", "SplitContainer1"}, {"BoxPlotFrm", "_isReady", "_initialSplitterDistance", "ContentSplitter"}, {"QCPlotFrm", "_initialized", "_defaultSplitterDistance", "OuterSplitContainer"}, {"MosaicPlotFrm", "_eventsEnabled", "_initialSplitterDistance", "MainSplitter"}, {"BAPlotFrm", "_initialized", "_defaultSplitterDistance", "MainSplitContainer"}}
+        Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+        Dim forms As New List(Of Windows.Forms.Form)
+        Try
+            For i As Integer = 0 To splitters.GetLength(0) - 1
+                Dim frm As Windows.Forms.Form = NewWindow(splitters(i, 0))
+                forms.Add(frm)
+                SetLoaded(frm, splitters(i, 1))
+                frm.GetType().GetField(splitters(i, 2), flags).SetValue(frm, 40)
+                Dim splitter As Windows.Forms.SplitContainer = CType(Member(frm, splitters(i, 3)), Windows.Forms.SplitContainer)
+                splitter.Size = New Size(300, 300)
+                ' The user drags the divider to 120: it comes back to 40.
+                splitter.SplitterDistance = 120
+                Raise(splitter, "OnSplitterMoved", New Windows.Forms.SplitterEventArgs(120, 0, 120, 0))
+                Assert.Equal(40, splitter.SplitterDistance)
+            Next
+        Finally
+            For Each frm As Windows.Forms.Form In forms
+                frm.Dispose()
+            Next
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RadioChoicesOpenTheInputsTheyNeed()
+        Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+        Dim contour As New ZENDEZO.ContourPlotFrm, dblDendro As New ZENDEZO.DblDendroFrm
+        Try
+            ' Both windows set up, each with a redraw under way, so a change only queues the next.
+            SetLoaded(contour, "_initialized")
+            GetType(ZENDEZO.ContourPlotFrm).GetField("_currentLevel", flags).SetValue(contour, 1)
+            SetLoaded(dblDendro, "_isInitialized")
+            GetType(ZENDEZO.DblDendroFrm).GetField("_step", flags).SetValue(dblDendro, 1)
+
+            ' Contour plot: custom Z slices open their list, automatic ones their count.
+            contour.RadioButton21.Checked = True
+            Assert.True(contour.TextBox24.Enabled)
+            Assert.False(contour.Panel26.Enabled)
+            contour.RadioButton22.Checked = True
+            Assert.False(contour.TextBox24.Enabled)
+            Assert.True(contour.Panel26.Enabled)
+            ' A custom gradient range opens its limits; custom legend labels open their list.
+            contour.RadioButtonNCSlot38.Checked = True
+            Assert.True(contour.GetPanelNCSlot46().Enabled)
+            contour.RadioButtonNCSlot44.Checked = True
+            Assert.False(contour.GetPanelNCSlot46().Enabled)
+            contour.RadioButtonNCSlot56.Checked = True
+            Assert.True(contour.GetTextBoxNCSlot60().Enabled)
+            Assert.False(contour.PanelNCSlot62.Enabled)
+
+            ' Double dendrogram: listed gradient legend labels open their list, numbered ones
+            ' their range.
+            dblDendro.RadioButtonNc44.Checked = True
+            Assert.True(dblDendro.TextBoxNc45.Enabled)
+            Assert.False(dblDendro.PanelNc38.Enabled)
+            dblDendro.RadioButtonNc37.Checked = True
+            Assert.False(dblDendro.TextBoxNc45.Enabled)
+            Assert.True(dblDendro.PanelNc38.Enabled)
+        Finally
+            contour.Dispose()
+            dblDendro.Dispose()
         End Try
     End Sub
 
@@ -196,6 +317,15 @@ Public Class PlotWindowTests
             Assert.Equal({40D, 25D}, {bars.DepthSpinBox.Value, bars.WidthSpinBox.Value})
             Assert.Equal({40D, 25D}, {scatter.SpinBox4.Value, scatter.SpinBox12.Value})
             Assert.Equal({40D, 25D}, {display.SpinBoxZoom.Value, display.SpinBoxElevation.Value})
+
+            ' Pressing on the 3D scatter and bar charts (turned to 50 and 30) shows the angles too.
+            For Each chart As Nevron.Chart.WinForm.NChartControl In {scatter.Chart1, bars.ChartControl}
+                chart.Charts(0).Projection.Rotation = 50
+                chart.Charts(0).Projection.Elevation = 30
+                Raise(chart, "OnMouseDown", New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 10, 10, 0))
+            Next
+            Assert.Equal({50D, 30D}, {scatter.SpinBox4.Value, scatter.SpinBox12.Value})
+            Assert.Equal({50D, 30D}, {bars.DepthSpinBox.Value, bars.WidthSpinBox.Value})
         Finally
             surface.Dispose()
             bars.Dispose()
@@ -246,9 +376,111 @@ Public Class PlotWindowTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub CancelClosesThePlotWindowAndLeavesTheCallersSettings()
+        ProcedureRun.SetPlotDefaults()
+        Dim types() As String = {"ScatterPlotErrorFrm", "BarChartFrm", "DblDendroFrm", "PieChartFrm", "CFPlotFrm", "SurfacePlot3DFrm", "ScatterPlot3DFrm", "ProbPlotFrm", "ParetoFrm", "RosePlotFrm", "DendroFrm", "ContourPlotFrm", "ViolinPlotFrm", "ScatterPlotFrm1", "KMPlotFrm", "DemingRegPlotFrm", "BarChart3DFrm", "BoxPlotFrm", "QCPlotFrm", "MosaicPlotFrm", "BAPlotFrm"}
+        Dim histogram As New ZENDEZO.HistogramFrm, forest As New ZENDEZO.ForestPlotFrm
+        Dim oddsRatio As New ZENDEZO.OddsRatioFrm, display As New ZENDEZO.MetaDisplay3DFrm
+        Try
+            ' The histogram window opened from a procedure panel: Cancel closes it, marks it
+            ' cancelled and leaves the settings the panel handed in.
+            histogram.ScatterPlot.InString = "panel settings"
+            ShownPastItsLoad(histogram)
+            Raise(histogram.BtnCancel, "OnClick", EventArgs.Empty)
+            Assert.False(histogram.Visible)
+            Assert.True(histogram._boolSetting1)
+            Assert.Equal("panel settings", histogram.ScatterPlot.InString)
+
+            ' Every other plot window's Cancel button, the forest plot's File > Cancel, the odds
+            ' ratio calculator's Cancel & Exit and the 3D display's Close close their window.
+            For Each name As String In types
+                Dim frm As Windows.Forms.Form = NewWindow(name)
+                Try
+                    ShownPastItsLoad(frm)
+                    Raise(Member(frm, "Btn_Cancel"), "OnClick", EventArgs.Empty)
+                    Assert.False(frm.Visible, name)
+                Finally
+                    frm.Dispose()
+                End Try
+            Next
+            ShownPastItsLoad(forest)
+            forest.menuFileCancel.PerformClick()
+            Assert.False(forest.Visible)
+            oddsRatio.Show()
+            Raise(oddsRatio.ButtonNC03, "OnClick", EventArgs.Empty)
+            Assert.False(oddsRatio.Visible)
+            ShownPastItsLoad(display)
+            Raise(display.ActionButton, "OnClick", EventArgs.Empty)
+            Assert.False(display.Visible)
+        Finally
+            histogram.Dispose()
+            forest.Dispose()
+            oddsRatio.Dispose()
+            display.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CancelInteractiveBoxIsKeptForTheProcedurePanel()
+        Dim printing As Boolean = GlobalSettings.IsPrinting
+        Dim forms As New List(Of Windows.Forms.Form)
+        ' Each window's box that Load shows when a procedure panel opens it without data
+        ' (GraphicsInitType 1); the panel reads IsPrinting back into its own check box.
+        Dim boxes(,) As String = {{"BarChartFrm", "ShowLegendCheckBox"}, {"ForestPlotFrm", "CancelInteractiveCheck"}, {"DblDendroFrm", "CheckBoxNc16"}, {"PieChartFrm", "CheckCancelInteractive"}, {"CFPlotFrm", "CheckCancelInteractive"}, {"SurfacePlot3DFrm", "GridCheckBox"}, {"ScatterPlot3DFrm", "CheckBox6"}, {"ParetoFrm", "CheckCancelInteractive"}, {"HistogramFrm", "Check_CancelInteractive"}, {"ContourPlotFrm", "Check_CancelInteractive"}, {"ViolinPlotFrm", "CheckBox26"}, {"KMPlotFrm", "CheckBoxSlot33"}, {"DemingRegPlotFrm", "CheckBox4"}, {"BarChart3DFrm", "CheckBox1"}, {"BoxPlotFrm", "CheckBoxControl2"}, {"QCPlotFrm", "CheckBox52"}, {"MosaicPlotFrm", "checkCancelInteractive"}, {"BAPlotFrm", "CheckBox74"}}
+        Try
+            For i As Integer = 0 To boxes.GetLength(0) - 1
+                Dim frm As Windows.Forms.Form = NewWindow(boxes(i, 0))
+                forms.Add(frm)
+                Dim box As Windows.Forms.CheckBox = CType(Member(frm, boxes(i, 1)), Windows.Forms.CheckBox)
+                box.Checked = True
+                Assert.True(GlobalSettings.IsPrinting, boxes(i, 0))
+                box.Checked = False
+                Assert.False(GlobalSettings.IsPrinting, boxes(i, 0))
+            Next
+        Finally
+            GlobalSettings.IsPrinting = printing
+            For Each frm As Windows.Forms.Form In forms
+                frm.Dispose()
+            Next
+        End Try
+    End Sub
+
     ''' <summary>Raises a component's event the way Windows Forms does, through its On... method.</summary>
     Private Shared Sub Raise(ByVal target As Object, ByVal method As String, ByVal e As EventArgs)
-        target.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
+        target.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
+    End Sub
+
+    ''' <summary>
+    ''' Shows a plot window as the program opens it: its Load stops at the blank string store (or
+    ''' its own wall) and the window stays open, as the application's fault handler lets the user
+    ''' go on.
+    ''' </summary>
+    Private Shared Sub ShownPastItsLoad(ByVal frm As Windows.Forms.Form)
+        Dim keepFault As Threading.ThreadExceptionEventHandler = Sub(sender, e)
+                                                                 End Sub
+        AddHandler Windows.Forms.Application.ThreadException, keepFault
+        Try
+            frm.Show()
+        Finally
+            RemoveHandler Windows.Forms.Application.ThreadException, keepFault
+        End Try
+    End Sub
+
+    ''' <summary>A window's control (a Friend WithEvents property) by the name the code gives it.</summary>
+    Private Shared Function Member(ByVal frm As Object, ByVal name As String) As Object
+        Return frm.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.IgnoreCase Or BindingFlags.DeclaredOnly).GetValue(frm)
+    End Function
+
+    ''' <summary>A new plot window of the named ZENDEZO class.</summary>
+    Private Shared Function NewWindow(ByVal name As String) As Windows.Forms.Form
+        Return CType(Activator.CreateInstance(GetType(ZENDEZO.HistogramFrm).Assembly.GetType("ZENDEZO." & name)), Windows.Forms.Form)
+    End Function
+
+    ''' <summary>Sets the flag a window's Load sets once its controls are in place.</summary>
+    Private Shared Sub SetLoaded(ByVal frm As Object, ByVal flag As String)
+        Dim field As FieldInfo = frm.GetType().GetField(flag, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic)
+        If field.FieldType Is GetType(Boolean) Then field.SetValue(frm, True) Else field.SetValue(frm, 1)
     End Sub
 
     Private Shared Function Number(ByVal box As Windows.Forms.TextBox) As Double
