@@ -1505,6 +1505,7 @@ Module ChartHelpers
         ffs = pfc.Families
 
         Dim ff As FontFamily
+        Dim Made As New List(Of IDisposable)
         'loop the fonts
         For i As Integer = 0 To ffs.Length - 1
             ff = ffs(i)
@@ -1517,7 +1518,14 @@ Module ChartHelpers
             ElseIf ff.IsStyleAvailable(FontStyle.Italic) Then
                 myTextFont = New Font(ff, Ctl.Font.Size, FontStyle.Italic)
             End If
-            Ctl.Items.Add(myTextFont.FontFamily.Name)
+            Ctl.Items.Add(myTextFont.Name)
+            Made.Add(myTextFont)
+        Next
+        ' The fonts and families are freed here: under Mono one left to the finalizer thread is freed
+        ' while this thread draws text, which corrupts the native font cache.
+        Made.AddRange(ffs)
+        For Each Item As IDisposable In Made
+            Item.Dispose()
         Next
 
         ' The handler is added on every call. Calling this twice on one control draws each item
