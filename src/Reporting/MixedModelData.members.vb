@@ -20,8 +20,6 @@ Partial Module MixedModelData
         Dim CV As Double
         Dim CVDistType As Integer
         Dim CVIsMixture As Integer
-        Dim CatCntrlVar As Integer
-        Dim CatSlopesId() As Integer
         Dim ColsInp As Integer
         Dim ComparisonLevel As Double
         Dim ComparisonMode As Integer
@@ -41,7 +39,6 @@ Partial Module MixedModelData
         Dim CovarianceGroupId As Integer
         Dim CovarianceInfo As MatrixInfo
         Dim DNum As Integer
-        Dim Data As PlotStructures.MRType
         Dim DataFilePath As String
         Dim DataStore As DataSession
         Dim DataStream As DataSession
@@ -63,7 +60,6 @@ Partial Module MixedModelData
         Dim ExtraOption As Integer
         Dim ExtraTermCount As Integer
         Dim ExtraTerms() As ModelTerm
-        Dim FLevelsUsed() As Integer
         Dim Factor() As Integer
         Dim FamilyLnk As Factors.FactorType
         Dim FigTitInfStatIntegr As String
@@ -72,8 +68,6 @@ Partial Module MixedModelData
         Dim Fitting As FittingRecord
         Dim FixedModel As LogLinearModels.MdlModelType
         Dim FixedTerm As ModelTerm
-        Dim FlagsA() As Integer
-        Dim FlagsB() As Integer
         Dim Fmt() As String
         Dim FormError As String
         Dim FormatStrings() As String
@@ -353,7 +347,6 @@ Partial Module MixedModelData
         Dim VarianceGroupId As Integer
         Dim Warning As String
         Dim WeightVar As Factors.FactorType
-        Dim Work As PlotStructures.MRType
         Dim XInfo As Object
         Dim XVar As Factors.FactorType
         Dim XWeights() As Double

@@ -130,8 +130,8 @@ Namespace Reporting
 			state.Convergence.Prec = 0.000006
 			state.DefaultCode = 0
 			state.Value21 = panel(21).V(0)
-			ReDim state.FlagsA(2)
-			ReDim state.FlagsB(2)
+			ReDim state.SubjectIndex(2)
+			ReDim state.SubjectFlags(2)
 
 			Dim cols() As Integer
 			ReDim cols(6)
@@ -163,22 +163,22 @@ Namespace Reporting
 			For listIdx = 1 To panel(28).V(0)
 				xList &= panel(nameCols(listIdx)).V(0) & StringTable.ReadString(50523)
 			Next
-			ProcDataHelpers.InitializeFactors(xList, 0, 0, state.Data.NumNXVars, state.Data.XVars)
-			If state.Data.NumNXVars > 0 Then
+			ProcDataHelpers.InitializeFactors(xList, 0, 0, state.Proc.NumNXVars, state.Proc.XVars)
+			If state.Proc.NumNXVars > 0 Then
 				Dim xIdx As Integer
-				For xIdx = 1 To state.Data.NumNXVars
+				For xIdx = 1 To state.Proc.NumNXVars
 					Dim covText As String
 					covText = ""
 					' All six rows are searched and the first row with a matching column wins.
 					' With no match, covText stays empty.
 					For pos = 1 To 6
 						varNo = SpecParser.ParseSingleIndex(0, panel(nameCols(pos)).V(0))
-						If varNo = state.Data.XVars(xIdx).Var.VarNo Then
+						If varNo = state.Proc.XVars(xIdx).Var.VarNo Then
 							covText = panel(covCols(pos)).V(0)
 							Exit For
 						End If
 					Next
-					MixedModelBuilder.ParseCovItems(covText, state.Data.XVars(xIdx).MxM.COV)
+					MixedModelBuilder.ParseCovItems(covText, state.Proc.XVars(xIdx).MxM.COV)
 				Next
 			End If
 
@@ -205,13 +205,13 @@ Namespace Reporting
 					Exit Sub
 			End Select
 			factorCount = 0
-			state.Data.NumVars = state.Data.NumNXVars
-			ReDim state.Data.Mdl.Vars(state.Data.NumVars)
+			state.Proc.NumVars = state.Proc.NumNXVars
+			ReDim state.Proc.Mdl.Vars(state.Proc.NumVars)
 			Dim fixedIdx As Integer
-			For fixedIdx = 1 To state.Data.NumNXVars
+			For fixedIdx = 1 To state.Proc.NumNXVars
 				' Fixed = 1 marks fixed factors; classification entries get 2 below.
-				state.Data.XVars(fixedIdx).Fixed = 1
-				state.Data.Mdl.Vars(fixedIdx) = state.Data.XVars(fixedIdx).Clone()
+				state.Proc.XVars(fixedIdx).Fixed = 1
+				state.Proc.Mdl.Vars(fixedIdx) = state.Proc.XVars(fixedIdx).Clone()
 			Next
 
 			ReDim cols(6)
@@ -342,45 +342,45 @@ Namespace Reporting
 			' extraCount is 0, so this is classCount + 1. The last slot is a subject placeholder
 			' with VarNo 0. For example, 3 classification variables give NumCXVars 4 and
 			' SubjectPos 4.
-			state.Data.NumCXVars = classCount + (extraCount - 0) + 1
-			ReDim state.Data.CVars(state.Data.NumCXVars)
+			state.Proc.NumCXVars = classCount + (extraCount - 0) + 1
+			ReDim state.Proc.CVars(state.Proc.NumCXVars)
 
 			If classCount > 0 Then
 				Dim copyIdx As Integer
 				For copyIdx = 1 To classCount
-					state.Data.CVars(copyIdx) = classVars(copyIdx).Clone()
+					state.Proc.CVars(copyIdx) = classVars(copyIdx).Clone()
 				Next
 			End If
-			state.SubjectPos = state.Data.NumCXVars
-			state.FlagsB(0) = 0
+			state.SubjectPos = state.Proc.NumCXVars
+			state.SubjectFlags(0) = 0
 			subjectVars(1).SubjectType = 1
-			state.Data.CVars(state.SubjectPos) = subjectVars(1).Clone()
+			state.Proc.CVars(state.SubjectPos) = subjectVars(1).Clone()
 			' Reset the starting point for factor variables in observation block
-			state.Data.NumVars = state.Data.NumVars + state.Data.NumCXVars
+			state.Proc.NumVars = state.Proc.NumVars + state.Proc.NumCXVars
 			' Mdl.Vars layout: fixed factors at 1..NumNXVars, then classification variables and
 			' the subject, with the response appended last. For example, 2 fixed and 3
 			' classification variables put the subject at 6 and the response at 7.
-			ReDim Preserve state.Data.Mdl.Vars(state.Data.NumVars)
+			ReDim Preserve state.Proc.Mdl.Vars(state.Proc.NumVars)
 			Dim classVarIdx As Integer
-			For classVarIdx = 1 To state.Data.NumCXVars
-				ProcDataHelpers.ResetVariable(state.Data.CVars(classVarIdx))
-				state.Data.CVars(classVarIdx).Fixed = 2
-				state.Data.CVars(classVarIdx).Var.InternalType = ZENDEZO.Enums._InternalType.TextOrNumeric
-				state.Data.Mdl.Vars(classVarIdx + state.Data.NumNXVars) = state.Data.CVars(classVarIdx).Clone()    'factor vars
+			For classVarIdx = 1 To state.Proc.NumCXVars
+				ProcDataHelpers.ResetVariable(state.Proc.CVars(classVarIdx))
+				state.Proc.CVars(classVarIdx).Fixed = 2
+				state.Proc.CVars(classVarIdx).Var.InternalType = ZENDEZO.Enums._InternalType.TextOrNumeric
+				state.Proc.Mdl.Vars(classVarIdx + state.Proc.NumNXVars) = state.Proc.CVars(classVarIdx).Clone()    'factor vars
 			Next
 			' NumXVars counts every predictor, including the subject slot, before the response is
 			' added.
-			state.Data.Mdl.NumXVars = state.Data.NumVars
+			state.Proc.Mdl.NumXVars = state.Proc.NumVars
 
 			'Get the Y variable
-			If state.Data.NumVars > 0 Then
-				ProcDataHelpers.InitializeFactors(panel(1).V(0), 0, 0, state.Data.NumYVars, state.Data.YVars)
-				If state.Data.NumYVars > 0 Then
-					state.Data.NumYVars = 1
-					state.Data.NumVars = state.Data.NumVars + 1
-					ReDim Preserve state.Data.Mdl.Vars(state.Data.NumVars)
-					state.Data.Mdl.Vars(state.Data.NumVars) = state.Data.YVars(1).Clone()
-					state.Data.YPos = state.Data.NumVars
+			If state.Proc.NumVars > 0 Then
+				ProcDataHelpers.InitializeFactors(panel(1).V(0), 0, 0, state.Proc.NumYVars, state.Proc.YVars)
+				If state.Proc.NumYVars > 0 Then
+					state.Proc.NumYVars = 1
+					state.Proc.NumVars = state.Proc.NumVars + 1
+					ReDim Preserve state.Proc.Mdl.Vars(state.Proc.NumVars)
+					state.Proc.Mdl.Vars(state.Proc.NumVars) = state.Proc.YVars(1).Clone()
+					state.Proc.YPos = state.Proc.NumVars
 				Else
 					state.ErrorMessage = StringTable.ReadString(1233706)
 					Exit Sub
@@ -390,26 +390,26 @@ Namespace Reporting
 				Exit Sub
 			End If
 			' Done with the Y variable
-			ReDim state.Data.Vt(state.Data.NumVars)
-			ReDim state.Data.Mdl.VLab(state.Data.NumVars)
+			ReDim state.Proc.Vt(state.Proc.NumVars)
+			ReDim state.Proc.Mdl.VLab(state.Proc.NumVars)
 			' Label 0 is fixed. Labels 1..NumVars follow Mdl.Vars order.
-			state.Data.Mdl.VLab(0) = StringTable.ReadString(341265)
-			state.Data.MaxColUsed = 0
+			state.Proc.Mdl.VLab(0) = StringTable.ReadString(341265)
+			state.Proc.MaxColUsed = 0
 			Dim labelIdx As Integer
-			For labelIdx = 1 To state.Data.NumVars
-				state.Data.Mdl.VLab(labelIdx) = ProcDataHelpers.GetVarDisplayName(state.Data.Mdl.Vars(labelIdx), state.LabelOption, 0)
-				state.Data.Vt(labelIdx) = state.Data.Mdl.Vars(labelIdx).Var.Clone()
-				If state.Data.MaxColUsed < state.Data.Vt(labelIdx).VarNo Then
-					state.Data.MaxColUsed = state.Data.Vt(labelIdx).VarNo
+			For labelIdx = 1 To state.Proc.NumVars
+				state.Proc.Mdl.VLab(labelIdx) = ProcDataHelpers.GetVarDisplayName(state.Proc.Mdl.Vars(labelIdx), state.LabelOption, 0)
+				state.Proc.Vt(labelIdx) = state.Proc.Mdl.Vars(labelIdx).Var.Clone()
+				If state.Proc.MaxColUsed < state.Proc.Vt(labelIdx).VarNo Then
+					state.Proc.MaxColUsed = state.Proc.Vt(labelIdx).VarNo
 				End If
 			Next
 			Dim checkIdx As Integer
 			' pos stays at the response, which was appended last, so only the response is checked
 			' against every other variable. A response that is also a predictor is an error.
-			For checkIdx = 1 To state.Data.NumVars - 1
-				pos = state.Data.NumVars
-				If state.Data.Vt(pos).VarNo = state.Data.Vt(checkIdx).VarNo Then
-					state.ErrorMessage = StringTable.ReadString(1233795) & state.Data.Mdl.Vars(pos).VarName & StringTable.ReadString(1233840)
+			For checkIdx = 1 To state.Proc.NumVars - 1
+				pos = state.Proc.NumVars
+				If state.Proc.Vt(pos).VarNo = state.Proc.Vt(checkIdx).VarNo Then
+					state.ErrorMessage = StringTable.ReadString(1233795) & state.Proc.Mdl.Vars(pos).VarName & StringTable.ReadString(1233840)
 					Exit Sub
 				End If
 			Next
@@ -468,14 +468,14 @@ Namespace Reporting
 					Dim found As Integer
 					found = 0
 					Dim varIndex As Integer
-					For varIndex = 1 To state.Data.NumVars
-						If state.Repeated(pos).GroupVar.Id = state.Data.Mdl.Vars(varIndex).Var.VarNo Then
+					For varIndex = 1 To state.Proc.NumVars
+						If state.Repeated(pos).GroupVar.Id = state.Proc.Mdl.Vars(varIndex).Var.VarNo Then
 							' Only Fixed = 2 entries (classification or subject) are accepted, so
 							' a fixed factor on the same column is skipped. Id changes from a
 							' column number to a position in Mdl.Vars.
-							If state.Data.Mdl.Vars(varIndex).Fixed = 2 Then
+							If state.Proc.Mdl.Vars(varIndex).Fixed = 2 Then
 								state.Repeated(pos).GroupVar.Id = varIndex
-								state.Repeated(pos).GroupVar.Var = state.Data.Mdl.Vars(varIndex)     'marks var as found
+								state.Repeated(pos).GroupVar.Var = state.Proc.Mdl.Vars(varIndex)     'marks var as found
 								found = 1
 								Exit For
 							End If
@@ -496,7 +496,7 @@ Namespace Reporting
 			state.RepeatedCount = pos
 			ReDim Preserve state.Repeated(pos)
 
-			MixedModelBuilder.ParseEffectsFormula(state.MainTerm, state.Data.NumVars, state.Data.Mdl.Vars)
+			MixedModelBuilder.ParseEffectsFormula(state.MainTerm, state.Proc.NumVars, state.Proc.Mdl.Vars)
 			' ParseEffectsFormula reports a failure through a non-empty TermName.
 			If Len(state.MainTerm.TermName) > 0 Then
 				state.ErrorMessage = state.MainTerm.TermName
@@ -504,7 +504,7 @@ Namespace Reporting
 			End If
 			Dim termIdx As Integer
 			For termIdx = 1 To state.ExtraTermCount
-				MixedModelBuilder.ParseEffectsFormula(state.ExtraTerms(termIdx), state.Data.NumVars, state.Data.Mdl.Vars)
+				MixedModelBuilder.ParseEffectsFormula(state.ExtraTerms(termIdx), state.Proc.NumVars, state.Proc.Mdl.Vars)
 				Dim itemIdx As Integer
 				For itemIdx = 1 To state.ExtraTerms(termIdx).TermCount
 					Dim matchIndex As Integer

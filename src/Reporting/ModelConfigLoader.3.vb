@@ -2,7 +2,7 @@ Namespace Reporting
 Partial Module ModelConfigLoader
 
 	''' <summary>
-	''' Fills WorkingC from the current data rows. Any error is stored in .Work.FormError (or
+	''' Fills WorkingC from the current data rows. Any error is stored in .Proc.FormError (or
 	''' WorkingC.FormError for the block check) and the method exits early, leaving later fields
 	''' unset.
 	''' </summary>
@@ -48,9 +48,9 @@ Partial Module ModelConfigLoader
 		StyleMapper.AppendLine(PanelFrm.RichTextBox_Notes, StringTable.ReadString(824021))
 
 		With WorkingC
-			.Work.NumRows.Total = ProcDataHelpers.GetNonEmptyRowCount()
-			If .Work.NumRows.Total < 1 Then
-				.Work.FormError = StringTable.ReadString(1192951)
+			.Proc.NumRows.Total = ProcDataHelpers.GetNonEmptyRowCount()
+			If .Proc.NumRows.Total < 1 Then
+				.Proc.FormError = StringTable.ReadString(1192951)
 				Exit Sub
 			End If
 			'
@@ -58,28 +58,28 @@ Partial Module ModelConfigLoader
 			'   initialize accumulators
 			'---------------------------------------------------------------------------
 			'
-			ReDim .Work.Mat.MinHold(.Work.Mdl.NumXVars)
-			ReDim .Work.Mat.MaxHold(.Work.Mdl.NumXVars)
+			ReDim .Proc.Mat.MinHold(.Proc.Mdl.NumXVars)
+			ReDim .Proc.Mat.MaxHold(.Proc.Mdl.NumXVars)
 			XMean = 0#
 
 			'
-			ReDim .Work.XObs(.Work.MaxColUsed)
+			ReDim .Proc.XObs(.Proc.MaxColUsed)
 
 			TotalRow = 0
-			ReDim .Work.Mdl.Cat(.Work.NumCXVars)
+			ReDim .Proc.Mdl.Cat(.Proc.NumCXVars)
 
-			ReDim .Work.ArrayData.RowUsed(.Work.NumRows.Total)
-			ReDim .Work.ArrayData.RowNM(.Work.NumRows.Total)
-			ReDim .Work.ArrayData.Row(.Work.NumRows.Total)
-			ReDim .Work.ArrayData.RowNY(.Work.NumRows.Total)
-			Y = New Double(.Work.NumRows.Total) {}
+			ReDim .Proc.ArrayData.RowUsed(.Proc.NumRows.Total)
+			ReDim .Proc.ArrayData.RowNM(.Proc.NumRows.Total)
+			ReDim .Proc.ArrayData.Row(.Proc.NumRows.Total)
+			ReDim .Proc.ArrayData.RowNY(.Proc.NumRows.Total)
+			Y = New Double(.Proc.NumRows.Total) {}
 
-			.Work.NumRows.Filtered = 0
-			.Work.NumRows.FMissing = 0
-			.Work.NumRows.XMissing = 0
-			.Work.NumRows.YMissing = 0
-			.Work.NumRows.Used = 0
-			For IRow = 1 To .Work.NumRows.Total
+			.Proc.NumRows.Filtered = 0
+			.Proc.NumRows.FMissing = 0
+			.Proc.NumRows.XMissing = 0
+			.Proc.NumRows.YMissing = 0
+			.Proc.NumRows.Used = 0
+			For IRow = 1 To .Proc.NumRows.Total
 				' Every 100 rows, poll for cancellation and post a progress line, so long files
 				' stay responsive.
 				If IRow Mod 100 = 0 Then
@@ -90,7 +90,7 @@ Partial Module ModelConfigLoader
 				'  check for filtered elements
 				'
 				If FilterEvaluator.CanShowRow(IRow, True) Then
-					Call ProcDataHelpers.LoadRowValuesOrBlank(IRow, .Work.NumVars, .Work.Vt, .Work.XObs, NumCol)
+					Call ProcDataHelpers.LoadRowValuesOrBlank(IRow, .Proc.NumVars, .Proc.Vt, .Proc.XObs, NumCol)
 					If .YVar.Var.VarNo > 0 Then
 						.YVar.Var.Row = IRow
 						Y2 = ProcDataHelpers.GetCellDouble(.YVar.Var)
@@ -113,8 +113,8 @@ Partial Module ModelConfigLoader
 					'     Check X Variables for missing
 					'-----------------------------------------------------------------------
 					If NumCol <> 0 Then
-						For I_V = 1 To .Work.Mdl.NumXVars
-							If .Work.Vt(I_V).IsMissing Then
+						For I_V = 1 To .Proc.Mdl.NumXVars
+							If .Proc.Vt(I_V).IsMissing Then
 								IReturn = 1
 								Exit For
 							End If
@@ -123,7 +123,7 @@ Partial Module ModelConfigLoader
 						'          Check for Missing Dependent Variable Value
 						'-----------------------------------------------------------------------
 						If IReturn = 0 Then
-							If .Work.Vt(.Work.YPos).IsMissing Then
+							If .Proc.Vt(.Proc.YPos).IsMissing Then
 								YMean = 1
 							End If
 						End If
@@ -138,17 +138,17 @@ Partial Module ModelConfigLoader
 						Y(TotalRow) = Y2
 						ObsUsed.Row = IRow
 						ObsUsed.YMissing = YMean
-						ObsUsed.CI = New Integer(.Work.NumCXVars) {}
-						ObsUsed.X = New Double(.Work.NumNXVars) {}
+						ObsUsed.CI = New Integer(.Proc.NumCXVars) {}
+						ObsUsed.X = New Double(.Proc.NumNXVars) {}
 
-						.Work.NumRows.Used = .Work.NumRows.Used + 1
-						.Work.ArrayData.RowUsed(TotalRow) = IRow
-						.Work.ArrayData.RowNM(.Work.NumRows.Used) = IRow
-						.Work.ArrayData.Row(.Work.NumRows.Used) = IRow
-						If .Work.NumNXVars > 0 Then
-							For I_V = 1 To .Work.NumNXVars
-								XToken = CDbl(.Work.XObs(.Work.Mdl.Vars(I_V).Var.VarNo))
-								With .Work.Mdl.Vars(I_V)
+						.Proc.NumRows.Used = .Proc.NumRows.Used + 1
+						.Proc.ArrayData.RowUsed(TotalRow) = IRow
+						.Proc.ArrayData.RowNM(.Proc.NumRows.Used) = IRow
+						.Proc.ArrayData.Row(.Proc.NumRows.Used) = IRow
+						If .Proc.NumNXVars > 0 Then
+							For I_V = 1 To .Proc.NumNXVars
+								XToken = CDbl(.Proc.XObs(.Proc.Mdl.Vars(I_V).Var.VarNo))
+								With .Proc.Mdl.Vars(I_V)
 									.Mean += XToken
 									.MeanCnt += 1.0
 								End With
@@ -157,26 +157,26 @@ Partial Module ModelConfigLoader
 								' The first kept row seeds min and max, so no starting value is
 								' needed.
 								If TotalRow > 1 Then
-									If XToken < .Work.Mat.MinHold(I_V) Then
-										.Work.Mat.MinHold(I_V) = XToken
+									If XToken < .Proc.Mat.MinHold(I_V) Then
+										.Proc.Mat.MinHold(I_V) = XToken
 									End If
-									If XToken > .Work.Mat.MaxHold(I_V) Then
-										.Work.Mat.MaxHold(I_V) = XToken
+									If XToken > .Proc.Mat.MaxHold(I_V) Then
+										.Proc.Mat.MaxHold(I_V) = XToken
 									End If
 								Else
-									.Work.Mat.MinHold(I_V) = XToken
-									.Work.Mat.MaxHold(I_V) = XToken
+									.Proc.Mat.MinHold(I_V) = XToken
+									.Proc.Mat.MaxHold(I_V) = XToken
 								End If
 							Next I_V
 						End If
 
-						If .Work.NumCXVars > 0 Then
-							For I_V = 1 To .Work.NumCXVars
-								FacCol = I_V + .Work.NumNXVars
+						If .Proc.NumCXVars > 0 Then
+							For I_V = 1 To .Proc.NumCXVars
+								FacCol = I_V + .Proc.NumNXVars
 								' For SubjectType 1, every kept row becomes its own category, with
 								' C(n) = n. NumC then ends equal to the kept row count.
-								If .Work.Mdl.Vars(FacCol).SubjectType = 1 Then
-									With .Work.Mdl.Cat(I_V)
+								If .Proc.Mdl.Vars(FacCol).SubjectType = 1 Then
+									With .Proc.Mdl.Cat(I_V)
 										.NumC += 1
 										Ccolh = .NumC
 										ReDim Preserve .C(Ccolh)
@@ -184,11 +184,11 @@ Partial Module ModelConfigLoader
 									End With
 
 								Else
-									ListCol = .Work.Mdl.Vars(FacCol).Var.VarNo
-									ModelFitting.AddUniqueObject(.Work.XObs(ListCol) _
-										, .Work.Mdl.Vars(FacCol).Var.DataType _
-										, .Work.Mdl.Cat(I_V).NumC _
-										, .Work.Mdl.Cat(I_V).C _
+									ListCol = .Proc.Mdl.Vars(FacCol).Var.VarNo
+									ModelFitting.AddUniqueObject(.Proc.XObs(ListCol) _
+										, .Proc.Mdl.Vars(FacCol).Var.DataType _
+										, .Proc.Mdl.Cat(I_V).NumC _
+										, .Proc.Mdl.Cat(I_V).C _
 										, ObsUsed.CI(I_V))
 
 								End If
@@ -199,16 +199,16 @@ Partial Module ModelConfigLoader
 					Else
 						' Rows dropped for missing X, missing Y or the sentinel are all counted
 						' here. YMissing stays 0, so RowNY is cut to length 0 below.
-						.Work.NumRows.XMissing += 1
+						.Proc.NumRows.XMissing += 1
 					End If
 				Else
-					.Work.NumRows.Filtered += 1
+					.Proc.NumRows.Filtered += 1
 				End If
 			Next IRow
 
 			' does the file contain a positive number of rows, and enough to fit the model?
-			If .Work.NumRows.Used < 2 Then
-				.Work.FormError = StringTable.ReadString(1215166)
+			If .Proc.NumRows.Used < 2 Then
+				.Proc.FormError = StringTable.ReadString(1215166)
 				Exit Sub
 			End If
 
@@ -216,21 +216,21 @@ Partial Module ModelConfigLoader
 			'Compute mean values of X variables
 			''''''''''''''''''''''''''''''''''
 
-			For I_C = 1 To .Work.NumNXVars
+			For I_C = 1 To .Proc.NumNXVars
 				' divide means by number of observations in computing
-				If .Work.Mdl.Vars(I_C).MeanCnt > 0 Then
-					.Work.Mdl.Vars(I_C).Mean /= .Work.Mdl.Vars(I_C).MeanCnt
+				If .Proc.Mdl.Vars(I_C).MeanCnt > 0 Then
+					.Proc.Mdl.Vars(I_C).Mean /= .Proc.Mdl.Vars(I_C).MeanCnt
 				End If
 
 				'       Check for Constants - Updated 11/9/89
 				'------------------------------------------------------------------------
-				If .Work.Mat.MinHold(I_C) = .Work.Mat.MaxHold(I_C) Then
-					.Work.FormError = StringTable.ReadString(1193132) & .Work.Mdl.VLab(I_C) & StringTable.ReadString(1193209)
+				If .Proc.Mat.MinHold(I_C) = .Proc.Mat.MaxHold(I_C) Then
+					.Proc.FormError = StringTable.ReadString(1193132) & .Proc.Mdl.VLab(I_C) & StringTable.ReadString(1193209)
 					Exit Sub
 				End If
 			Next I_C
 
-			.Work.Nobs = TotalRow
+			.Proc.Nobs = TotalRow
 			' Trim Y to the kept rows so distinct values come only from real data.
 			ReDim Preserve Y(TotalRow)
 
@@ -238,40 +238,40 @@ Partial Module ModelConfigLoader
 
 			'  reallocate row stuff
 			'-----------------------------------------------------------------------
-			ReDim Preserve .Work.ArrayData.RowUsed(TotalRow)
-			ReDim Preserve .Work.ArrayData.RowNM(.Work.NumRows.Used)
-			ReDim Preserve .Work.ArrayData.Row(.Work.NumRows.Used)
-			ReDim Preserve .Work.ArrayData.RowNY(.Work.NumRows.YMissing)
+			ReDim Preserve .Proc.ArrayData.RowUsed(TotalRow)
+			ReDim Preserve .Proc.ArrayData.RowNM(.Proc.NumRows.Used)
+			ReDim Preserve .Proc.ArrayData.Row(.Proc.NumRows.Used)
+			ReDim Preserve .Proc.ArrayData.RowNY(.Proc.NumRows.YMissing)
 			' set up categorical variables
-			For I_C = 1 To .Work.NumCXVars
-				FacCol = I_C + .Work.NumNXVars      ' position of categorical variable in list of variables
-				Call CellClassifier.ReorderIndices(.Work.Mdl.Cat(I_C).NumC _
-					, .Work.Mdl.Cat(I_C).C _
-					, .Work.Mdl.Cat(I_C).CI _
-					, .Work.Mdl.Cat(I_C).CIS _
-					, .Work.Mdl.Vars(FacCol).Var)
-				.Work.Mdl.Vars(FacCol).NumLevels = .Work.Mdl.Cat(I_C).NumC
+			For I_C = 1 To .Proc.NumCXVars
+				FacCol = I_C + .Proc.NumNXVars      ' position of categorical variable in list of variables
+				Call CellClassifier.ReorderIndices(.Proc.Mdl.Cat(I_C).NumC _
+					, .Proc.Mdl.Cat(I_C).C _
+					, .Proc.Mdl.Cat(I_C).CI _
+					, .Proc.Mdl.Cat(I_C).CIS _
+					, .Proc.Mdl.Vars(FacCol).Var)
+				.Proc.Mdl.Vars(FacCol).NumLevels = .Proc.Mdl.Cat(I_C).NumC
 			Next
-			' LoadCategories may set .Work.FormError, which is copied to the model before exiting.
-			Call RegressionEngine.LoadCategories(1, .Work.NumNXVars, .Work.NumCXVars, .Work.YPos, ModelCat, .Work.Mdl)
-			If Len(.Work.FormError) > 0 Then
-				.Work.Mdl.FormError = .Work.FormError
+			' LoadCategories may set .Proc.FormError, which is copied to the model before exiting.
+			Call RegressionEngine.LoadCategories(1, .Proc.NumNXVars, .Proc.NumCXVars, .Proc.YPos, ModelCat, .Proc.Mdl)
+			If Len(.Proc.FormError) > 0 Then
+				.Proc.Mdl.FormError = .Proc.FormError
 				Exit Sub
 			End If
 
-			ReDim .MCollection(.Work.NumRows.Used)
+			ReDim .MCollection(.Proc.NumRows.Used)
 
 			' set up sums for variance and mean
-			ListCol = .Work.YVars(1).Var.VarNo            ' find column that response variable is stored in
+			ListCol = .Proc.YVars(1).Var.VarNo            ' find column that response variable is stored in
 			Dim YLeaveOutMean = 0.0
 			Dim YLeaveOutVar = 0.0
 			Dim YLeaveOutNum As Double = 0
 			' store all the values
-			For I_V = 1 To .Work.NumRows.Used
+			For I_V = 1 To .Proc.NumRows.Used
 				' XObs holds only the last row loaded in the first pass, so each kept row is
 				' reloaded here.
-				IRow = .Work.ArrayData.RowNM(I_V)
-				Call ProcDataHelpers.LoadRowValuesOrBlank(IRow, .Work.NumVars, .Work.Vt, .Work.XObs, NumCol)
+				IRow = .Proc.ArrayData.RowNM(I_V)
+				Call ProcDataHelpers.LoadRowValuesOrBlank(IRow, .Proc.NumVars, .Proc.Vt, .Proc.XObs, NumCol)
 				If .YVar.Var.VarNo > 0 Then
 					.YVar.Var.Row = IRow
 					Y2 = ProcDataHelpers.GetCellDouble(.YVar.Var)
@@ -281,35 +281,35 @@ Partial Module ModelConfigLoader
 
 				' set up dimensions of arrays to hold independent variables and corresponding dimension numbers
 				With .MCollection(I_V)
-					ReDim .Indices(WorkingC.Work.NumCXVars)
-					ReDim .Values(WorkingC.Work.NumNXVars)
+					ReDim .Indices(WorkingC.Proc.NumCXVars)
+					ReDim .Values(WorkingC.Proc.NumNXVars)
 					.Indices(0) = IRow
 					.[End] = IRow
 					' Values(0) comes from the YVars(1) column, while Weight is Y2. With no
 					' response variable, Y2 is the row number.
-					.Values(0) = CDbl(WorkingC.Work.XObs(ListCol))   ' save Y value
+					.Values(0) = CDbl(WorkingC.Proc.XObs(ListCol))   ' save Y value
 					.Weight = Y2
 
 					YLeaveOutNum = YLeaveOutNum + 1.0
 					YLeaveOutMean = YLeaveOutMean + .Values(0)
 					YLeaveOutVar = YLeaveOutVar + (.Values(0) * .Values(0))
 
-					For K = 1 To WorkingC.Work.NumNXVars
-						.Values(K) = CDbl(WorkingC.Work.XObs(WorkingC.Work.Mdl.Vars(K).Var.VarNo))
+					For K = 1 To WorkingC.Proc.NumNXVars
+						.Values(K) = CDbl(WorkingC.Proc.XObs(WorkingC.Proc.Mdl.Vars(K).Var.VarNo))
 					Next K
 
-					For K = 1 To WorkingC.Work.NumCXVars
-						L = K + WorkingC.Work.NumNXVars
-						If WorkingC.Work.Mdl.Vars(L).SubjectType <> 1 Then
-							J = WorkingC.Work.Mdl.Vars(L).Var.VarNo
+					For K = 1 To WorkingC.Proc.NumCXVars
+						L = K + WorkingC.Proc.NumNXVars
+						If WorkingC.Proc.Mdl.Vars(L).SubjectType <> 1 Then
+							J = WorkingC.Proc.Mdl.Vars(L).Var.VarNo
 							' convert .XObs(J) into .Indices(K) so that it matches the values in .Mdl.Cat(K).C.
-							If IsNumeric(WorkingC.Work.XObs(J)) Then
-								WorkingC.Work.XObs(J) = SpecialFunctions.ToDouble2(WorkingC.Work.XObs(J))
+							If IsNumeric(WorkingC.Proc.XObs(J)) Then
+								WorkingC.Proc.XObs(J) = SpecialFunctions.ToDouble2(WorkingC.Proc.XObs(J))
 							End If
-							ModelFitting.AddUniqueObject(WorkingC.Work.XObs(J) _
-								, WorkingC.Work.Mdl.Vars(L).Var.DataType _
-								, WorkingC.Work.Mdl.Cat(K).NumC _
-								, WorkingC.Work.Mdl.Cat(K).C _
+							ModelFitting.AddUniqueObject(WorkingC.Proc.XObs(J) _
+								, WorkingC.Proc.Mdl.Vars(L).Var.DataType _
+								, WorkingC.Proc.Mdl.Cat(K).NumC _
+								, WorkingC.Proc.Mdl.Cat(K).C _
 								, FactorLevels)
 							' FactorLevels is the level index that AddUniqueObject returns for
 							' this value in Cat(K).C.
@@ -343,24 +343,24 @@ Partial Module ModelConfigLoader
 
 			'' set up number of levels for all class variables
 			''------------------------------------------------------
-			.NumLevelsDependentVar = .Work.Mdl.Cat(.CatCntrlVar).NumC
+			.NumLevelsDependentVar = .Proc.Mdl.Cat(.SubjectPos).NumC
 
 			' Only slot 1 is filled.
 			For IRow = 1 To 1
-				If .CatSlopesId(IRow) > 0 Then
-					.FLevelsUsed(IRow) = .Work.Mdl.Cat(.CatSlopesId(IRow)).NumC
+				If .SubjectIndex(IRow) > 0 Then
+					.SubjectFlags(IRow) = .Proc.Mdl.Cat(.SubjectIndex(IRow)).NumC
 				Else
-					.FLevelsUsed(IRow) = 1
+					.SubjectFlags(IRow) = 1
 				End If
 			Next IRow
 
 			'' collect the rows at each response level
 			''------------------------------------------------
 			ReDim .MCollectionAtLevelDV(.NumLevelsDependentVar)
-			For IRow = 1 To .Work.NumRows.Used
+			For IRow = 1 To .Proc.NumRows.Used
 				' The control factor's level index picks the bucket. BlockId counts the rows
 				' already in that bucket.
-				AvailableLevels = .MCollection(IRow).Indices(.CatCntrlVar)
+				AvailableLevels = .MCollection(IRow).Indices(.SubjectPos)
 				With .MCollectionAtLevelDV(AvailableLevels)
 					.BlockId += 1
 					ReDim Preserve .BlockCols(.BlockId)
@@ -404,12 +404,12 @@ Partial Module ModelConfigLoader
 						End If
 
 						If R = 1 Then
-							Select Case WorkingC.FLevelsUsed(0)
+							Select Case WorkingC.SubjectFlags(0)
 								Case 0
 									.BlockLeft = 0
 									.BlockRight = 0
 								Case 1
-									.BlockLeft = WorkingC.MCollection(IRow).Indices(WorkingC.CatSlopesId(1))
+									.BlockLeft = WorkingC.MCollection(IRow).Indices(WorkingC.SubjectIndex(1))
 									.BlockRight = 0
 								Case Else
 									.BlockLeft = 0
@@ -445,13 +445,13 @@ Partial Module ModelConfigLoader
 			Next I
 
 			' types and values of base categorical variables
-			For K = 1 To .Work.NumCXVars
-				With .Work.Mdl.Vars(K + .Work.NumNXVars)
-					NumCats = WorkingC.Work.Mdl.Cat(K).NumC
+			For K = 1 To .Proc.NumCXVars
+				With .Proc.Mdl.Vars(K + .Proc.NumNXVars)
+					NumCats = WorkingC.Proc.Mdl.Cat(K).NumC
 					.MxM.Class_Item.NumCat = NumCats
 					.MxM.Class_Item.Cat = New String(NumCats) {}
 					For J = 1 To NumCats
-						.MxM.Class_Item.Cat(J) = CStr(WorkingC.Work.Mdl.Cat(K).C(J))
+						.MxM.Class_Item.Cat(J) = CStr(WorkingC.Proc.Mdl.Cat(K).C(J))
 						' The base category name is matched case-insensitively.
 						If UCase(.MxM.Class_Item.Cat(J)) = UCase(.MxM.Class_Item.Base) Then
 							.MxM.Class_Item.BaseId = J

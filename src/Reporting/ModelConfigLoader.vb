@@ -7,16 +7,16 @@ Partial Module ModelConfigLoader
         Dim varId As Integer
         Dim term As String
         ' With zero covariates the result is empty, without even the header.
-        If model.Data.Mdl.COV.NumCovVars = 0 Then
+        If model.Proc.Mdl.COV.NumCovVars = 0 Then
             result = ""
         Else
             result = "Values of Covariates to be used: " & vbCrLf & vbCrLf
-            For index = 1 To model.Data.Mdl.COV.NumCovVars
-                varId = model.Data.Mdl.COV.CovVarId(
+            For index = 1 To model.Proc.Mdl.COV.NumCovVars
+                varId = model.Proc.Mdl.COV.CovVarId(
                     index)
-                term = model.Data.Mdl.Vars(
+                term = model.Proc.Mdl.Vars(
                     varId).VarNameLabel & " = " & ListSamples.FormatNumberValue(
-                        model.Data.Mdl.COV.Value(row, index),
+                        model.Proc.Mdl.COV.Value(row, index),
                         model.Formats(8))
                 ' The first term takes no separator, so two covariates read "A = 1, B = 2" with no
                 ' leading or trailing comma.
