@@ -56,10 +56,7 @@ Partial Module MixedModelData
         Dim ErrorMessage As String
         Dim EstLevel As Integer
         Dim EstimationMethod As Integer
-        Dim ExtraModels() As LogLinearModels.MdlModelType
         Dim ExtraOption As Integer
-        Dim ExtraTermCount As Integer
-        Dim ExtraTerms() As ModelTerm
         Dim Factor() As Integer
         Dim FamilyLnk As Factors.FactorType
         Dim FigTitInfStatIntegr As String
@@ -115,7 +112,6 @@ Partial Module MixedModelData
         Dim MCollection() As SplitInfo
         Dim MCollectionAtLevelDV() As BlockInfo
         Dim MSE As Double
-        Dim MainTerm As ModelTerm
         Dim MakePlots As Integer
         Dim MaxLikeIndex As Integer
         Dim MaxLikePool As Integer
@@ -225,7 +221,6 @@ Partial Module MixedModelData
         Dim RandomModels() As LogLinearModels.MdlModelType
         Dim RandomTerms() As ModelTerm
         Dim Repeated() As MxM_RepeatedType
-        Dim RepeatedCount As Integer
         Dim RepeatedGroupId As Integer
         Dim RepeatedIndex As Integer
         Dim RepeatedPatterns() As MxM_RepeatedType

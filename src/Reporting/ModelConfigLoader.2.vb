@@ -413,7 +413,7 @@ Namespace Reporting
 					Exit Sub
 				End If
 			Next
-			state.MainTerm.TermIndex = (Math.Abs(panel(17).V(0)))
+			state.FixedTerm.TermIndex = (Math.Abs(panel(17).V(0)))
 			Dim termText As String
 			termText = ""
 			ReDim cols(6)
@@ -437,9 +437,9 @@ Namespace Reporting
 			Dim secondCols() As Integer = cols
 			' Any exception while building the main term is reported only as a generic message.
 			Try
-				ModelBuilder2.SetupModelWithIndices(panel, 1, 1, firstCols, secondCols, 167, 8, 169, 100, termText, state.MainTerm.TermOrder)
+				ModelBuilder2.SetupModelWithIndices(panel, 1, 1, firstCols, secondCols, 167, 8, 169, 100, termText, state.FixedTerm.TermOrder)
 				termText = SpecParser.ReplaceAliases(termText)
-				state.MainTerm.TermLabel = termText
+				state.FixedTerm.TermLabel = termText
 			Catch ex As Exception
 				state.ErrorMessage = StringTable.ReadString(1233947)
 				Exit Sub
@@ -449,9 +449,9 @@ Namespace Reporting
 			termText = ""
 			' ExtraTermCount is 0, so the extra-term loop below does not run from this method.
 			pos = 0
-			state.ExtraTermCount = pos
-			ReDim Preserve state.ExtraModels(pos)
-			ReDim Preserve state.ExtraTerms(pos)
+			state.NumRandomTerms = pos
+			ReDim Preserve state.RandomModels(pos)
+			ReDim Preserve state.RandomTerms(pos)
 			' Sized for 5 patterns, then trimmed to the number actually filled.
 			ReDim state.Repeated(5)
 			pos = 0
@@ -493,38 +493,38 @@ Namespace Reporting
 				state.ErrorMessage = StringTable.ReadString(1233986)
 				Exit Sub
 			End If
-			state.RepeatedCount = pos
+			state.NumRepeated = pos
 			ReDim Preserve state.Repeated(pos)
 
-			MixedModelBuilder.ParseEffectsFormula(state.MainTerm, state.Proc.NumVars, state.Proc.Mdl.Vars)
+			MixedModelBuilder.ParseEffectsFormula(state.FixedTerm, state.Proc.NumVars, state.Proc.Mdl.Vars)
 			' ParseEffectsFormula reports a failure through a non-empty TermName.
-			If Len(state.MainTerm.TermName) > 0 Then
-				state.ErrorMessage = state.MainTerm.TermName
+			If Len(state.FixedTerm.TermName) > 0 Then
+				state.ErrorMessage = state.FixedTerm.TermName
 				Exit Sub
 			End If
 			Dim termIdx As Integer
-			For termIdx = 1 To state.ExtraTermCount
-				MixedModelBuilder.ParseEffectsFormula(state.ExtraTerms(termIdx), state.Proc.NumVars, state.Proc.Mdl.Vars)
+			For termIdx = 1 To state.NumRandomTerms
+				MixedModelBuilder.ParseEffectsFormula(state.RandomTerms(termIdx), state.Proc.NumVars, state.Proc.Mdl.Vars)
 				Dim itemIdx As Integer
-				For itemIdx = 1 To state.ExtraTerms(termIdx).TermCount
+				For itemIdx = 1 To state.RandomTerms(termIdx).TermCount
 					Dim matchIndex As Integer
 					matchIndex = 0
 					Dim subIdx As Integer
-					For subIdx = 1 To state.ExtraTerms(termIdx).TermItems(itemIdx).LevelCount
+					For subIdx = 1 To state.RandomTerms(termIdx).TermItems(itemIdx).LevelCount
 						' Every term item must contain the TermEnd variable, or the term is
 						' rejected.
-						If state.ExtraTerms(termIdx).TermItems(itemIdx).Items(subIdx).ItemIndex = state.ExtraTerms(termIdx).TermEnd Then
+						If state.RandomTerms(termIdx).TermItems(itemIdx).Items(subIdx).ItemIndex = state.RandomTerms(termIdx).TermEnd Then
 							matchIndex = itemIdx
 							Exit For
 						End If
 					Next
 					If matchIndex = 0 Then
-						state.ErrorMessage = StringTable.ReadString(1114174) & itemIdx & StringTable.ReadString(1234085) & state.ExtraTerms(termIdx).TermLabel & StringTable.ReadString(1234130)
+						state.ErrorMessage = StringTable.ReadString(1114174) & itemIdx & StringTable.ReadString(1234085) & state.RandomTerms(termIdx).TermLabel & StringTable.ReadString(1234130)
 						Exit Sub
 					End If
 				Next
-				If Len(state.ExtraTerms(termIdx).TermName) > 0 Then
-					state.ErrorMessage = state.ExtraTerms(termIdx).TermName
+				If Len(state.RandomTerms(termIdx).TermName) > 0 Then
+					state.ErrorMessage = state.RandomTerms(termIdx).TermName
 					Exit Sub
 				End If
 			Next
