@@ -57,6 +57,7 @@ Partial Friend NotInheritable Class FitReportWriter
         Next
 
         WriteFitHeader()
+        AutoReportModule.ApplyKeepTogetherLayout(_headerFormat, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
         ProcDataHelpers.WriteReportHeader(_panelForm, _headerFormat, "")
         _panelForm.BuildProcSettingsReport(1, _headerFormat)
 

@@ -57,4 +57,64 @@ Public Class CurveFitTests
         Assert.Contains("0.6-0.274786534395", report)
     End Sub
 
+    <Fact>
+    Public Sub LogisticCurveIsFittedToTheValuesThatMadeTheData()
+        ' Y the logistic distribution function at location 3.5 and scale 1, 1 / (1 + e^-(x - 3.5)),
+        ' on X 1 to 6: the least-squares fit of that model (procedure 538, FitReportWriter, model
+        ' choice 2) must return 3.5 and 1, so its stored predictions are the data themselves:
+        ' 0.07585818 at x = 1 up to 0.92414182 at x = 6. Started at 3 and 2 and held to one
+        ' iteration (slot 15 at 0) it stops at 3.78 and 0.51, away from them.
+        Dim xs(5), ys(5) As Double
+        For row As Integer = 0 To 5
+            xs(row) = row + 1
+            ys(row) = 1 / (1 + Math.Exp(-(xs(row) - 3.5)))
+        Next
+        ProcedureRun.TypeColumns(xs, ys)
+        Values.NumberFormat = Globalization.CultureInfo.CurrentCulture.NumberFormat
+
+        ' The slots its entry reads: response column 2 (1), predictor column 1 (3), the model
+        ' (5), the Marquardt settings (lambda 0.01, raised 10-fold and lowered 10-fold, no Nash
+        ' step, 100 iterations), alpha 0.05, seed 12345, each parameter's bounds and start typed
+        ' (mode 1: location -10, 3, 10; scale 0.01, 2, 10), no bootstrap, and the predicted
+        ' values stored (150).
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(460)
+        For Each textSlot As Integer In {61, 70, 91, 92, 300, 305}
+            panel.PanelObjects(textSlot).V(0) = ""
+        Next
+        panel.PanelObjects(1).V(0) = "2"
+        panel.PanelObjects(3).V(0) = "1"
+        panel.PanelObjects(5).V(0) = 2
+        panel.PanelObjects(11).V(0) = "0.01"
+        panel.PanelObjects(12).V(0) = "10"
+        panel.PanelObjects(13).V(0) = "0.1"
+        panel.PanelObjects(14).V(0) = "0"
+        panel.PanelObjects(15).V(0) = "100"
+        panel.PanelObjects(20).V(0) = "0.05"
+        panel.PanelObjects(63).V(0) = "12345"
+        panel.PanelObjects(301).V(0) = 1
+        panel.PanelObjects(302).V(0) = "-10"
+        panel.PanelObjects(303).V(0) = "3"
+        panel.PanelObjects(304).V(0) = "10"
+        panel.PanelObjects(306).V(0) = 1
+        panel.PanelObjects(307).V(0) = "0.01"
+        panel.PanelObjects(308).V(0) = "2"
+        panel.PanelObjects(309).V(0) = "10"
+        panel.PanelObjects(150).V(0) = 1
+        GlobalSettings.CurrentProcDataStorage.ResetProcDataStorage()
+
+        Dim procId As Integer = 538
+        Dim newProc As New FitReportWriter
+        Dim stored As Object(,)
+        Try
+            newProc.BuildPlotReport(procId, panel.PanelObjects, panel)
+            stored = GlobalSettings.CurrentProcDataStorage.StorageData
+        Finally
+            GlobalSettings.CurrentProcDataStorage.ResetProcDataStorage()
+            GlobalSettings.IsProbabilityCalculated = False
+        End Try
+        For row As Integer = 1 To 6
+            Assert.Equal(ys(row - 1), CDbl(stored(row, 1)), 10)
+        Next
+    End Sub
+
 End Class
