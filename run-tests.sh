@@ -28,8 +28,10 @@ testhome=$(mktemp -d)
 # The tests create the program's forms, which share one window system: they run one at a time.
 # A test that ends on the program's error path waits on a modal message box; the run is stopped after
 # 600 s and the test that was running counts as failed.
+# They run in the runner's own application domain (-noappdomain), so the summary is printed before Mono
+# finalizes what the tests left (see below).
 HOME="$testhome" XDG_CONFIG_HOME= timeout 600 xvfb-run -a mono "$runner" tests/App.Tests/bin/Debug/net48/App.Tests.dll \
-  -parallel none -verbose 2>&1 | tee "$log" || status=$?
+  -parallel none -noappdomain -verbose 2>&1 | tee "$log" || status=$?
 rm -rf "$testhome"
 summary=$(grep -E 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+' "$log" | tail -1 || true)
 if [ -z "$summary" ]; then
@@ -40,5 +42,12 @@ if [ -z "$summary" ]; then
 fi
 n() { echo "$summary" | sed -E "s/.*$1: ([0-9]+).*/\1/"; }
 total=$(n Total); errors=$(n Errors); failed=$(n Failed); skipped=$(n Skipped)
+# In about one run in ten Mono aborts as it exits, after the summary: libgdiplus's heap check fails while the
+# runtime finalizes the drawing objects left at exit (GdipDeleteFont, GdipDeleteStringFormat). The results are
+# complete by then, so that abort is reported and not counted; an abort before the summary fails the run above.
+if [ "$status" -eq 134 ]; then
+  echo "mono aborted at exit, after the summary; the results above are complete"
+  status=0
+fi
 echo "$((total - errors - failed - skipped)) passed, $((failed + errors)) failed"
 [ "$status" -eq 0 ] && [ "$((failed + errors))" -eq 0 ]
