@@ -7,7 +7,7 @@ cd "$(dirname "$0")"
 
 missing=""
 [ -e /usr/lib/mono/4.5/Facades/System.Runtime.dll ] || missing="$missing mono-complete"
-ls /usr/lib/libgdiplus.so* /usr/lib/*/libgdiplus.so* >/dev/null 2>&1 || missing="$missing libgdiplus"
+[ -n "$(ls /usr/lib/libgdiplus.so* /usr/lib/*/libgdiplus.so* 2>/dev/null)" ] || missing="$missing libgdiplus"
 command -v xvfb-run >/dev/null 2>&1 || missing="$missing xvfb"
 command -v xauth >/dev/null 2>&1 || missing="$missing xauth"
 if [ -n "$missing" ]; then
