@@ -17,13 +17,7 @@ Public Class AttributeChartTests
         ' so 0) and 0.38953080, written under segment 1. The np and u charts list each subgroup's
         ' row, proportion and sample size. The cells of a row stand side by side, as their
         ' separators are blank.
-        Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
-        Dim counts() As Double = {2, 4, 3, 1, 5}
-        For row As Integer = 0 To 4
-            grid.Sheet.SetValue(row, 0, counts(row))
-            grid.Sheet.SetValue(row, 1, 20.0)
-        Next
-        ProcedureRun.OpenReportWindows()
+        ProcedureRun.TypeColumns({2, 4, 3, 1, 5}, {20, 20, 20, 20, 20})
         Values.NumberFormat = Globalization.CultureInfo.CurrentCulture.NumberFormat
 
         ' The slots their panels (FormLayouts2, cases 352 to 355) fill and the entries read:

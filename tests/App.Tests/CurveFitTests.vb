@@ -14,13 +14,7 @@ Public Class CurveFitTests
         ' the ranking holds the model's rank, its terms, its R-squared and its difference from the
         ' best; the best of the family, a two-term model, reaches 0.87478653, so the straight line
         ' lies 0.6 - 0.87478653 = -0.27478653 below it.
-        Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
-        Dim ys() As Double = {2, 4, 5, 4, 5}
-        For row As Integer = 0 To 4
-            grid.Sheet.SetValue(row, 0, CDbl(row + 1))
-            grid.Sheet.SetValue(row, 1, ys(row))
-        Next
-        ProcedureRun.OpenReportWindows()
+        ProcedureRun.TypeColumns({1, 2, 3, 4, 5}, {2, 4, 5, 4, 5})
         Values.NumberFormat = Globalization.CultureInfo.CurrentCulture.NumberFormat
 
         ' The slots its panel (ReportPageModule, case 356) fills and its entry reads: response

@@ -87,20 +87,14 @@ Public Class KaplanMeierTests
         panel.PanelObjects(84).V(0) = "0.05"
         panel.PanelObjects(60).V(0) = 1
 
-        ' The row limit of the options window, set as a user sets it (see above).
-        Dim rowLimit As Integer = GlobalSettings.DefaultRowHeight
-        GlobalSettings.DefaultRowHeight = 100
-        Try
-            Dim procId As Integer = 262
-            Dim newProc As New PanelReportBuilder
-            newProc.LoadPanelData(procId, panel.PanelObjects, panel)
-        Finally
-            GlobalSettings.DefaultRowHeight = rowLimit
-        End Try
-        GlobalSettings.IsProbabilityCalculated = False
+        ' Listed up to the options window's row limit, set as a user sets it (see above).
+        Dim report As String = ProcedureRun.ListedReport(Sub()
+                                                             Dim procId As Integer = 262
+                                                             Dim newProc As New PanelReportBuilder
+                                                             newProc.LoadPanelData(procId, panel.PanelObjects, panel)
+                                                         End Sub)
 
         ' Time, estimate and standard error side by side.
-        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
         Assert.Contains("50.80.1788854381", report)
         Assert.Contains("40.60.2190890230", report)
         Assert.Contains("20.30.2387467277", report)

@@ -102,13 +102,7 @@ Public Class ModelFitTests
         ' -0.212381, 0.096190, 0.004762 give SSE 0.1070476 on 4 df, MSE 0.0267619, and the slope's
         ' error Sqrt(0.0267619 / 17.5) = 0.0391056: t = 50.92432. The model's sum of squares is
         ' 1.9914286^2 * 17.5 = 69.4012857.
-        Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
-        Dim y() As Double = {2.1, 3.9, 6.2, 7.8, 10.1, 12}
-        For row As Integer = 0 To 5
-            grid.Sheet.SetValue(row, 0, CDbl(row + 1))
-            grid.Sheet.SetValue(row, 1, y(row))
-        Next
-        ProcedureRun.OpenReportWindows()
+        ProcedureRun.TypeColumns({1, 2, 3, 4, 5, 6}, {2.1, 3.9, 6.2, 7.8, 10.1, 12})
 
         ' The slots its entry reads: y (1) and x (3), the search's lambda and its steps (46 to
         ' 48), Nash's phi (49), the iteration limit (50), 95% limits (54), the percentiles (66), the

@@ -103,9 +103,9 @@ Public Class PlotWindowTests
             ' The button each window's code styles and folds the panel with.
             Dim buttons() As Windows.Forms.Button = {histogram.PrimaryButton, scatterError.Button023, barChart.SaveButton, dblDendro.ActionButton, pie.ButtonSecond, cfPlot.ActionButton2, scatter3D.ResetButton, pareto.HelpButton, rose.OkButton, dendro.btnMax, violin.RunButton, scatter.ButtonNC2, kmPlot.ApplyButton, deming.Button32, boxPlot.RunButton, forest.Button02, surface.Button102, prob.HoverButton, contour.helpButton, qcPlot.ButtonDone, mosaic.FirstButton, baPlot.Button86}
             For Each button As Windows.Forms.Button In buttons
-                Raise(button, "OnMouseEnter", EventArgs.Empty)
+                ProcedureRun.RaiseControlEvent(button, "OnMouseEnter", EventArgs.Empty)
                 Assert.Equal(light, button.ForeColor.ToArgb())
-                Raise(button, "OnMouseLeave", EventArgs.Empty)
+                ProcedureRun.RaiseControlEvent(button, "OnMouseLeave", EventArgs.Empty)
                 Assert.Equal(dark, button.ForeColor.ToArgb())
             Next
 
@@ -116,19 +116,19 @@ Public Class PlotWindowTests
                 Dim splitter As Windows.Forms.SplitContainer = CType(presses(i, 1), Windows.Forms.SplitContainer)
                 Dim press As String = If(presses(i, 0) Is histogram.PrimaryButton OrElse presses(i, 0) Is violin.RunButton, "OnMouseClick", "OnMouseDown")
                 GlobalSettings.PlotWidth = 1
-                Raise(presses(i, 0), press, New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
+                ProcedureRun.RaiseControlEvent(presses(i, 0), press, New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 0, 0, 0))
                 Assert.True(splitter.Panel1Collapsed, "window " & i)
                 Assert.Equal(0, GlobalSettings.PlotWidth)
-                Raise(presses(i, 0), "OnKeyDown", New Windows.Forms.KeyEventArgs(Windows.Forms.Keys.Space))
+                ProcedureRun.RaiseControlEvent(presses(i, 0), "OnKeyDown", New Windows.Forms.KeyEventArgs(Windows.Forms.Keys.Space))
                 Assert.False(splitter.Panel1Collapsed)
                 Assert.Equal(1, GlobalSettings.PlotWidth)
             Next
 
             ' The 3D display's top button folds its options away and opens them again.
             Dim open As Boolean = display.MainTabs.Enabled
-            Raise(display.ActionButton2, "OnClick", EventArgs.Empty)
+            ProcedureRun.RaiseControlEvent(display.ActionButton2, "OnClick", EventArgs.Empty)
             Assert.NotEqual(open, display.MainTabs.Enabled)
-            Raise(display.ActionButton2, "OnClick", EventArgs.Empty)
+            ProcedureRun.RaiseControlEvent(display.ActionButton2, "OnClick", EventArgs.Empty)
             Assert.Equal(open, display.MainTabs.Enabled)
         Finally
             GlobalSettings.PlotWidth = width
@@ -157,7 +157,7 @@ Public Class PlotWindowTests
             ' The first click (PlotHeight 0) only asks for the window with the next picture.
             GlobalSettings.PlotHeight = 0
             display.Hide()
-            Raise(rose.Btn_Detach, "OnClick", EventArgs.Empty)
+            ProcedureRun.RaiseControlEvent(rose.Btn_Detach, "OnClick", EventArgs.Empty)
             Assert.Equal(1, GlobalSettings.PlotHeight)
             Assert.False(display.Visible)
 
@@ -165,7 +165,7 @@ Public Class PlotWindowTests
             Dim buttons() As Windows.Forms.Button = {scatterError.Btn_Detach, dblDendro.Btn_Detach, cfPlot.Btn_Detach, probPlot.Btn_Detach, pareto.Btn_Detach, rose.Btn_Detach, dendro.Btn_Detach, violin.Btn_Detach, qcPlot.Btn_Detach, mosaic.Btn_Detach, histogram.BtnDetach, barChart.Btn_Detach, forest.btnDetach, pie.Btn_Detach, contour.Btn_Detach, scatter.Btn_Detach, kmPlot.Btn_Detach, deming.Btn_Detach, boxPlot.Btn_Detach, baPlot.Btn_Detach}
             For i As Integer = 0 To buttons.Length - 1
                 display.Hide()
-                Raise(buttons(i), "OnClick", EventArgs.Empty)
+                ProcedureRun.RaiseControlEvent(buttons(i), "OnClick", EventArgs.Empty)
                 Assert.True(display.Visible, forms(i).Name)
             Next
         Finally
@@ -249,7 +249,7 @@ Public Class PlotWindowTests
                 splitter.Size = New Size(300, 300)
                 ' The user drags the divider to 120: it comes back to 40.
                 splitter.SplitterDistance = 120
-                Raise(splitter, "OnSplitterMoved", New Windows.Forms.SplitterEventArgs(120, 0, 120, 0))
+                ProcedureRun.RaiseControlEvent(splitter, "OnSplitterMoved", New Windows.Forms.SplitterEventArgs(120, 0, 120, 0))
                 Assert.Equal(40, splitter.SplitterDistance)
             Next
         Finally
@@ -311,7 +311,7 @@ Public Class PlotWindowTests
             For Each chart As Nevron.Chart.WinForm.NChartControl In charts
                 chart.Charts(0).Projection.Rotation = 40
                 chart.Charts(0).Projection.Elevation = 25
-                Raise(chart, "OnMouseUp", New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 10, 10, 0))
+                ProcedureRun.RaiseControlEvent(chart, "OnMouseUp", New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 10, 10, 0))
             Next
             Assert.Equal({40D, 25D}, {surface.SpinBox042.Value, surface.SpinBox108.Value})
             Assert.Equal({40D, 25D}, {bars.DepthSpinBox.Value, bars.WidthSpinBox.Value})
@@ -322,7 +322,7 @@ Public Class PlotWindowTests
             For Each chart As Nevron.Chart.WinForm.NChartControl In {scatter.Chart1, bars.ChartControl}
                 chart.Charts(0).Projection.Rotation = 50
                 chart.Charts(0).Projection.Elevation = 30
-                Raise(chart, "OnMouseDown", New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 10, 10, 0))
+                ProcedureRun.RaiseControlEvent(chart, "OnMouseDown", New Windows.Forms.MouseEventArgs(Windows.Forms.MouseButtons.Left, 1, 10, 10, 0))
             Next
             Assert.Equal({50D, 30D}, {scatter.SpinBox4.Value, scatter.SpinBox12.Value})
             Assert.Equal({50D, 30D}, {bars.DepthSpinBox.Value, bars.WidthSpinBox.Value})
@@ -346,9 +346,9 @@ Public Class PlotWindowTests
             display.CheckBoxAxisZ.Checked = True
             display.ComboBoxTheme.SelectedIndex = 0
             display.ScrollBarSpeed.Value = 5
-            Raise(display.RefreshTimer, "OnTick", EventArgs.Empty)
+            ProcedureRun.RaiseControlEvent(display.RefreshTimer, "OnTick", EventArgs.Empty)
             Assert.Equal(35D, display.SpinBoxZoom.Value)
-            Raise(display.RefreshTimer, "OnTick", EventArgs.Empty)
+            ProcedureRun.RaiseControlEvent(display.RefreshTimer, "OnTick", EventArgs.Empty)
             Assert.Equal(40D, display.SpinBoxZoom.Value)
         Finally
             display.Dispose()
@@ -362,7 +362,7 @@ Public Class PlotWindowTests
         Try
             ' What Load ends with (the form is set up); a redraw is under way, so the change only
             ' queues the next one.
-            GetType(ZENDEZO.DblDendroFrm).GetField("_isInitialized", flags).SetValue(frm, True)
+            SetLoaded(frm, "_isInitialized")
             GetType(ZENDEZO.DblDendroFrm).GetField("_step", flags).SetValue(frm, 1)
             Dim plot As FieldInfo = GetType(ZENDEZO.DblDendroFrm).GetField("_dendroStructure", flags)
             frm.RadioButton08.Checked = True
@@ -387,7 +387,7 @@ Public Class PlotWindowTests
             ' cancelled and leaves the settings the panel handed in.
             histogram.ScatterPlot.InString = "panel settings"
             ShownPastItsLoad(histogram)
-            Raise(histogram.BtnCancel, "OnClick", EventArgs.Empty)
+            ProcedureRun.RaiseControlEvent(histogram.BtnCancel, "OnClick", EventArgs.Empty)
             Assert.False(histogram.Visible)
             Assert.True(histogram._boolSetting1)
             Assert.Equal("panel settings", histogram.ScatterPlot.InString)
@@ -398,7 +398,7 @@ Public Class PlotWindowTests
                 Dim frm As Windows.Forms.Form = NewWindow(name)
                 Try
                     ShownPastItsLoad(frm)
-                    Raise(Member(frm, "Btn_Cancel"), "OnClick", EventArgs.Empty)
+                    ProcedureRun.RaiseControlEvent(Member(frm, "Btn_Cancel"), "OnClick", EventArgs.Empty)
                     Assert.False(frm.Visible, name)
                 Finally
                     frm.Dispose()
@@ -408,10 +408,10 @@ Public Class PlotWindowTests
             forest.menuFileCancel.PerformClick()
             Assert.False(forest.Visible)
             oddsRatio.Show()
-            Raise(oddsRatio.ButtonNC03, "OnClick", EventArgs.Empty)
+            ProcedureRun.RaiseControlEvent(oddsRatio.ButtonNC03, "OnClick", EventArgs.Empty)
             Assert.False(oddsRatio.Visible)
             ShownPastItsLoad(display)
-            Raise(display.ActionButton, "OnClick", EventArgs.Empty)
+            ProcedureRun.RaiseControlEvent(display.ActionButton, "OnClick", EventArgs.Empty)
             Assert.False(display.Visible)
         Finally
             histogram.Dispose()
@@ -444,11 +444,6 @@ Public Class PlotWindowTests
                 frm.Dispose()
             Next
         End Try
-    End Sub
-
-    ''' <summary>Raises a component's event the way Windows Forms does, through its On... method.</summary>
-    Private Shared Sub Raise(ByVal target As Object, ByVal method As String, ByVal e As EventArgs)
-        target.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
     End Sub
 
     ''' <summary>

@@ -146,7 +146,7 @@ Friend Module ProcedureRun
     ''' (OnGotFocus, OnKeyPress, OnClick): a window that is not shown takes no focus, keys or clicks.
     ''' </summary>
     Friend Sub RaiseControlEvent(ByVal control As Object, ByVal onMethod As String, ByVal e As EventArgs)
-        control.GetType().GetMethod(onMethod, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {e.GetType()}, Nothing).Invoke(control, {e})
+        control.GetType().GetMethod(onMethod, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic, Nothing, {e.GetType()}, Nothing).Invoke(control, {e})
     End Sub
 
     ''' <summary>
@@ -215,6 +215,23 @@ Friend Module ProcedureRun
         End Try
         If actFault IsNot Nothing Then Throw New InvalidOperationException("In the dialog: " & actFault.Message, actFault)
         Return faults
+    End Function
+
+    ''' <summary>
+    ''' The report that run writes. Rows are listed only up to the options window's row limit,
+    ''' which the start leaves 0 (its default is kept in the blank string store), so the limit
+    ''' is set here as a user sets it in that window.
+    ''' </summary>
+    Friend Function ListedReport(ByVal run As Action) As String
+        Dim rowLimit As Integer = GlobalSettings.DefaultRowHeight
+        GlobalSettings.DefaultRowHeight = 100
+        Try
+            run()
+        Finally
+            GlobalSettings.DefaultRowHeight = rowLimit
+        End Try
+        GlobalSettings.IsProbabilityCalculated = False
+        Return GlobalSettings.LastOutputForm.TextControl1.Text
     End Function
 
 End Module

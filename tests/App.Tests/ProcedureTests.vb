@@ -237,14 +237,7 @@ Public Class ProcedureTests
         ' t = 1 / 0.4472136 = 2.2360680, P = 0.0445047. P(T > t) on 4 df is
         ' 1/2 I(4 / (4 + t^2); 2, 1/2) (mpmath's betainc). Cells: bound, difference, error, t, df,
         ' probability; the sample's row: n, mean, deviation, error, t(0.975; 4), limits.
-        Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
-        Dim first() As Double = {5, 7, 6, 9, 8}
-        Dim second() As Double = {4, 5, 5, 6, 5}
-        For row As Integer = 0 To 4
-            grid.Sheet.SetValue(row, 0, first(row))
-            grid.Sheet.SetValue(row, 1, second(row))
-        Next
-        ProcedureRun.OpenReportWindows()
+        ProcedureRun.TypeColumns({5, 7, 6, 9, 8}, {4, 5, 5, 6, 5})
         Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(80)
         panel.PanelObjects(16).V(0) = "1"
         panel.PanelObjects(17).V(0) = If(procId = 410, "2", "5")

@@ -116,7 +116,7 @@ Public Class RegressionTests
         panel.PanelObjects(30).V(0) = 1
         panel.PanelObjects(37).V(0) = 1
 
-        Dim report As String = ListedReport(Sub()
+        Dim report As String = ProcedureRun.ListedReport(Sub()
                                                 Dim procId As Integer = 153
                                                 Dim newProc As New RegressionReport7
                                                 newProc.BuildResidualPlots(procId, panel.PanelObjects, panel)
@@ -153,7 +153,7 @@ Public Class RegressionTests
         panel.PanelObjects(30).V(0) = 1
         panel.PanelObjects(37).V(0) = 1
 
-        Dim report As String = ListedReport(Sub()
+        Dim report As String = ProcedureRun.ListedReport(Sub()
                                                 Dim procId As Integer = 540
                                                 Dim newProc As New RegressionReport2
                                                 newProc.BuildRegressionPlots(procId, panel.PanelObjects, panel)
@@ -197,23 +197,6 @@ Public Class RegressionTests
         panel.PanelObjects(25).V(0) = 1
         panel.PanelObjects(26).V(0) = 1
         Return panel
-    End Function
-
-    ''' <summary>
-    ''' The report that run writes. Rows are listed only up to the options window's row limit,
-    ''' which the start leaves 0 (its default is kept in the blank string store), so the limit
-    ''' is set here as a user sets it in that window.
-    ''' </summary>
-    Private Shared Function ListedReport(ByVal run As Action) As String
-        Dim rowLimit As Integer = GlobalSettings.DefaultRowHeight
-        GlobalSettings.DefaultRowHeight = 100
-        Try
-            run()
-        Finally
-            GlobalSettings.DefaultRowHeight = rowLimit
-        End Try
-        GlobalSettings.IsProbabilityCalculated = False
-        Return GlobalSettings.LastOutputForm.TextControl1.Text
     End Function
 
     ''' <summary>Row 1's RStudent, DFFITS, Cook's D, COVRATIO and DFBETAS, side by side.</summary>

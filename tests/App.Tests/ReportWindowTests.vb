@@ -74,7 +74,7 @@ Public Class ReportWindowTests
         nextPage.PerformClick()
         nextPage.PerformClick()
         Assert.Equal(3, frm.textControl1.InputPosition.Page)
-        Click(frm.CopyButton)
+        ProcedureRun.RaiseControlEvent(frm.CopyButton, "OnClick", EventArgs.Empty)
         Assert.Equal(2, frm.textControl1.InputPosition.Page)
     End Sub
 
@@ -125,17 +125,12 @@ Public Class ReportWindowTests
         Return GlobalSettings.LastOutputForm
     End Function
 
-    ''' <summary>A click on a toolbar button of the hidden window, as the button raises it.</summary>
-    Private Shared Sub Click(ByVal button As System.Windows.Forms.Control)
-        GetType(System.Windows.Forms.Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(button, {EventArgs.Empty})
-    End Sub
-
     ''' <summary>
     ''' A press of a zoom button, released before its repeat starts: the release is queued, and the
     ''' press handler's loop takes it in (Application.DoEvents) and stops.
     ''' </summary>
     Private Shared Sub PressAndRelease(ByVal frm As ZENDEZO.OutputFrm, ByVal button As System.Windows.Forms.Control)
-        Dim raise = Sub(name As String) GetType(System.Windows.Forms.Control).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(button, {New System.Windows.Forms.MouseEventArgs(System.Windows.Forms.MouseButtons.Left, 1, 1, 1, 0)})
+        Dim raise = Sub(name As String) ProcedureRun.RaiseControlEvent(button, name, New System.Windows.Forms.MouseEventArgs(System.Windows.Forms.MouseButtons.Left, 1, 1, 1, 0))
         frm.BeginInvoke(Sub() raise("OnMouseUp"))
         raise("OnMouseDown")
     End Sub
