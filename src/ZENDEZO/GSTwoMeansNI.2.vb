@@ -10,7 +10,6 @@ Namespace ZENDEZO
         ''' </summary>
         Friend Sub ComputeGroupSequentialDesign(ByRef procIndex As Integer, ByRef panelObjs() As Reporting.Reporting2.PanelObjType, ByRef panelForm As PanelFrm)
 
-            Dim beta As Double
             Dim powLevel As Integer
             Dim numStagesLoop As Integer
             Dim numDigits As Integer
@@ -301,7 +300,7 @@ Namespace ZENDEZO
             End If
 
             ' An entry of 80 gives 0.20.
-            beta = 1.0 - _standardDeviation / 100.0
+            _looks(0).CIAlpha = 1.0 - _standardDeviation / 100.0
             _dataSetName = Reporting.ListSamples.FormatNumberValue(_standardDeviation, Reporting.StringTable.ReadString(119942))
             ' Every stage loop and sub-look array below is sized from this value.
             _looks(0).NumStages = numLooks

@@ -280,6 +280,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
         _pageHeight = 0
         If _pageHeight = 1 Then _pageHeight = 0 Else _pageHeight = 2
 
+        _looks(0).CIAlpha = 1 - _maxValue / 100
         TestLabel = ListSamples.FormatNumberValue(_maxValue, StringTable.ReadString(119942))
 
         _looks(0).NumStages = numStages

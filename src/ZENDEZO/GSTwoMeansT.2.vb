@@ -316,6 +316,7 @@ Partial Public NotInheritable Class GSTwoMeansT
             _iterationLimit = 2
         End If
 
+        _looks(0).CIAlpha = 1 - _betaLevel / 100
         _studyTitle = ListSamples.FormatNumberValue(_betaLevel, StringTable.ReadString(119942))
         _looks(0).NumStages = stageCount
 

@@ -13,7 +13,6 @@ Namespace ZENDEZO
 		''' </summary>
 		Friend Sub ConfigureGroupSequentialDesign(ByRef ProcedureId As Integer, ByRef PanelObjs() As Reporting2.PanelObjType, ByRef Frm As PanelFrm)
 
-			Dim PwrAlpha As Double
 			Dim SolveFor As Integer
 			Dim InputStagesData As Integer
 			Dim FixSamp As Integer
@@ -277,7 +276,7 @@ Namespace ZENDEZO
 			End If
 
 			' The percentage becomes a tail probability; for example, 95 gives 0.05.
-			PwrAlpha = 1.0# - (MeanTwo / 100.0#)
+			_looks(0).CIAlpha = 1.0# - (MeanTwo / 100.0#)
 			_analysisLabel = ListSamples.FormatNumberValue(MeanTwo, StringTable.ReadString(119942))
 
 			_looks(0).NumStages = NumLooks

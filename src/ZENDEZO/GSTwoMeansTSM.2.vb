@@ -16,7 +16,6 @@ Partial Public NotInheritable Class GSTwoMeansTSM
       'This subroutine performs computations and/or calls other
       '  routines that do.
       '******************************CODE STARTS HERE***********************
-      Dim testBeta As Double
       Dim plotOption, lastCheckStage As Integer
       Dim procedureCode As Integer = 507
       PanelObjects = PropsArray
@@ -264,7 +263,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
       Else
          _maxIterations = 2
       End If
-      testBeta = 1 - _upperBound / 100
+      _looks(0).CIAlpha = 1 - _upperBound / 100
       _designLabel = ListSamples.FormatNumberValue(_upperBound, StringTable.ReadString(119942))
       _looks(0).NumStages = numStages
       Select Case _looks(0).GSDesign

@@ -16,7 +16,6 @@ Namespace ZENDEZO
 
             ' Reads every panel setting into the looks, builds the boundaries for the chosen
             ' design, computes power and writes the report. Failures end at L3 or L4.
-            Dim alpha As Double
             Dim Choice As Integer
             Dim MNAMEDM As Integer
             Dim PanelNum As Integer = 502
@@ -307,7 +306,7 @@ Namespace ZENDEZO
                 _precisionDigits = 2
             End If
             ' For example, an _upperLimit of 95 gives alpha = 0.05.
-            alpha = 1 - _upperLimit / 100
+            _looks(0).CIAlpha = 1 - _upperLimit / 100
             _sampleLabel = ListSamples.FormatNumberValue(_upperLimit, StringTable.ReadString(119942))
             _looks(0).NumStages = NumStages
 

@@ -11,7 +11,6 @@ Namespace ZENDEZO
         ''' </summary>
         Friend Sub LoadDesignData(ByRef NumStg As Integer, ByRef Sections() As Reporting2.PanelObjType, ByRef My_GSFrm As PanelFrm)
 
-            Dim confLevel As Double
             Dim sampleOption, lastStage As Integer
             Dim procId As Integer = 508
             _panelObjects = Sections
@@ -307,7 +306,7 @@ Namespace ZENDEZO
             If PageCountLimit = 1 Then PageCountLimit = 0 Else PageCountLimit = 2
 
             ' For example, Maximum 5 gives 0.95.
-            confLevel = 1.0# - (Maximum / 100)
+            _looks(0).CIAlpha = 1.0# - (Maximum / 100)
             _groupOneLabel = ListSamples.FormatNumberValue(Maximum, StringTable.ReadString(119942))
 
             _looks(0).NumStages = nStages

@@ -12,7 +12,6 @@ Namespace ZENDEZO
         ''' the report. Any message placed in AuthorName aborts through BuildDesign_Fail.
         ''' </summary>
         Friend Sub BuildDesign(ByRef NumTablesOut As Integer, ByRef PanelObjOut() As Reporting2.PanelObjType, ByRef PF As PanelFrm)
-            Dim betaValue As Double
             Dim sampleCount As Integer
             Dim lastStage As Integer
             Dim numDecimals As Integer
@@ -297,7 +296,7 @@ Namespace ZENDEZO
             If FontSize = 1 Then FontSize = 0 Else FontSize = 2
 
             ' UpperLimit is a percentage. For example, 80 gives 0.20.
-            betaValue = 1.0 - UpperLimit / 100.0
+            _looks(0).CIAlpha = 1.0 - UpperLimit / 100.0
             ReportLabel = ListSamples.FormatNumberValue(UpperLimit, StringTable.ReadString(119942))
 
             _looks(0).NumStages = stageTotal

@@ -14,7 +14,6 @@ Partial Public NotInheritable Class GSTwoSurv
     ''' handler in this method, so an exception passes to the caller.
     ''' </summary>
     Friend Sub ComputeGroupSequential(ByRef PResults As Integer, ByRef PTypes() As Reporting2.PanelObjType, ByRef Pfrm As PanelFrm)
-        Dim confLevel As Double
         Dim sampleOption As Integer
         Dim lastStage As Integer
         Dim timeCount As Integer
@@ -371,7 +370,7 @@ Partial Public NotInheritable Class GSTwoSurv
         End If
 
         ' Tolerance2 is a percentage, so 5 gives 0.95.
-        confLevel = 1 - Tolerance2 / 100
+        _looks(0).CIAlpha = 1 - Tolerance2 / 100
         _studyTitle = ListSamples.FormatNumberValue(Tolerance2, StringTable.ReadString(119942))
 
         _looks(0).NumStages = numStages

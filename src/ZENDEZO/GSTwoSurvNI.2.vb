@@ -12,7 +12,6 @@ Partial Public NotInheritable Class GSTwoSurvNI
     ''' and resumes at L2, so the output view is restored.
     ''' </summary>
     Friend Sub LoadGroupSequentialDesign(ByRef procedureIndex As Integer, ByRef panelObjects() As Reporting2.PanelObjType, ByRef panelForm As PanelFrm)
-        Dim lowerFraction As Double
         Dim optionValue As Integer
         Dim lastStage As Integer
         Dim pointCount As Integer
@@ -324,7 +323,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
             _pageNumber = 2
         End If
         ' For example, an _upperBound of 95 gives 0.05.
-        lowerFraction = 1 - _upperBound / 100
+        _looks(0).CIAlpha = 1 - _upperBound / 100
         _trialLabel = ListSamples.FormatNumberValue(_upperBound, StringTable.ReadString(119942))
 
         _looks(0).NumStages = numStages

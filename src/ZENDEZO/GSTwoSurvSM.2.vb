@@ -353,6 +353,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
          _maxIterations = 2
       End If
 
+      _looks(0).CIAlpha = 1 - _upperLimit / 100
       _designLabel = ListSamples.FormatNumberValue(_upperLimit, StringTable.ReadString(119942))
 
       _looks(0).NumStages = maxLooks
