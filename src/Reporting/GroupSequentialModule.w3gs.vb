@@ -19,8 +19,14 @@ Partial Module GroupSequentialModule
     ''' for the first (design) delta. A side a design or look does not hold counts as 10 (upper) or
     ''' -10 (lower), which no statistic crosses. At complete information (t = 1) the power is 1 when Z
     ''' lies beyond a boundary, else 0; a missing Z (-1.7E+308) gives 0.
+    ''' The final look (looks(0).NumStagesFinal, which each class sets just before this call, when it
+    ''' holds data) also gets its interval: CIAlpha
+    ''' from look 0 (1 - the level of slot 142 / 100, as the class stores it), CILevelB = 1 - CIAlpha,
+    ''' PValueLowerOrUpper = its alternative (1 lower, 2 upper), and DeltaCI from
+    ''' ComputeLookInterval on the efficacy side; the designs holding BH also get DeltaCI2 and
+    ''' CILevelB2 from the BH side, mirrored.
     ''' </summary>
-    Friend Sub ComputeConditionalPowers(ByVal looks() As LookType)
+    Friend Sub ComputeConditionalPowers(ByVal looks() As LookType, ByVal panel As ZENDEZO.PanelFrm)
         Dim numStages As Integer = looks(0).NumStages
         Dim lastLook As Integer = Math.Min(looks(0).NumStagesData, UBound(looks))
         Dim numDels As Integer = looks(0).NumDels
@@ -75,7 +81,43 @@ Partial Module GroupSequentialModule
         For look As Integer = 0 To lastLook
             looks(look).PPwr = If(numDels >= 1, looks(0).CPwr(1), 0)
         Next look
+
+        Dim f As Integer = looks(0).NumStagesFinal
+        If f >= 1 And f <= lastLook Then
+            With looks(f)
+                .CIAlpha = looks(0).CIAlpha
+                .CILevelB = 1 - .CIAlpha
+                .PValueLowerOrUpper = .AlternativeHypo
+                Dim up As Boolean = (.BE.TestDirection = 1)
+                Dim effBnd() As Double = If(up, .BE.HiBndZ, .BE.LoBndZ)
+                Dim harmBnd() As Double = If(looks(0).GSDesign Mod 3 <> 1, If(up, .BH.LoBndZ, .BH.HiBndZ), Nothing)
+                .DeltaCI = ComputeLookInterval(looks(f), f, effBnd, harmBnd, If(up, 1, -1), panel)
+                If harmBnd IsNot Nothing Then
+                    .CILevelB2 = .CILevelB
+                    .DeltaCI2 = ComputeLookInterval(looks(f), f, harmBnd, effBnd, If(up, -1, 1), panel)
+                End If
+            End With
+        End If
     End Sub
+
+    ''' <summary>
+    ''' The interval (1 lower, 2 upper) of level look.CILevelB at look stage, in the units of Z over
+    ''' the square root of the look's information InfoVal (Diff's units where Z is Diff over its
+    ''' error and the information one over the squared error), by the stage-wise ordering of
+    ''' PowerBoundaryTools.ComputeConfidenceBounds: far holds the boundaries of the side searched,
+    ''' near those of the other side (Nothing: none, -10). For a side below zero (sign -1) Z and the
+    ''' boundaries are mirrored and the bounds mirrored back. At a first look it is the fixed-sample
+    ''' interval Diff -/+ z(1 - CIAlpha / 2) SE: Diff 1, SE 0.7071068 at 95% gives -0.3859, 2.3859.
+    ''' </summary>
+    Private Function ComputeLookInterval(ByVal look As LookType, ByVal stage As Integer, ByVal far() As Double, ByVal near() As Double, ByVal sign As Integer, ByVal panel As ZENDEZO.PanelFrm) As Double()
+        Dim hi(stage), lo(stage), bounds(2) As Double
+        For k As Integer = 1 To stage
+            hi(k) = sign * far(k)
+            lo(k) = If(near Is Nothing, -10, sign * near(k))
+        Next k
+        PowerBoundaryTools.ComputeConfidenceBounds(look.CILevelB, sign * look.Z, stage, look.InfoVal, lo, hi, 0.0000001, bounds, 200, panel)
+        Return If(sign = 1, bounds, New Double() {0, -bounds(2), -bounds(1)})
+    End Function
 
 End Module
 End Namespace

@@ -21,7 +21,8 @@ Partial Public NotInheritable Class GSOneMeanT
     ''' for every delta and its prior power, which the report writes for each look.
     ''' </summary>
     Private Sub ConvertBoundsToZ()
-        GroupSequentialModule.ComputeConditionalPowers(_looks)
+        SetFinalStageCount()
+        GroupSequentialModule.ComputeConditionalPowers(_looks, _panelFrm)
     End Sub
 
     ''' <summary>

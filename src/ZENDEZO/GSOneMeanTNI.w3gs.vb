@@ -21,7 +21,8 @@ Partial Public NotInheritable Class GSOneMeanTNI
     ''' for every delta and its prior power, which the report writes for each look.
     ''' </summary>
     Private Sub ComputeBoundaries()
-        GroupSequentialModule.ComputeConditionalPowers(_looks)
+        ApplyFinalStageCount()
+        GroupSequentialModule.ComputeConditionalPowers(_looks, _panelForm)
     End Sub
 
     ''' <summary>

@@ -21,7 +21,8 @@ Partial Public NotInheritable Class GSOneMeanTSM
     ''' for every delta and its prior power, which the report writes for each look.
     ''' </summary>
     Private Sub ComputePowerCurves()
-        GroupSequentialModule.ComputeConditionalPowers(_looks)
+        SetNumStagesFinal()
+        GroupSequentialModule.ComputeConditionalPowers(_looks, Panel)
     End Sub
 
     ''' <summary>

@@ -21,7 +21,8 @@ Partial Public NotInheritable Class GSOneMeanZ
     ''' for every delta and its prior power, which the report writes for each look.
     ''' </summary>
     Private Sub FinalizeTables()
-        GroupSequentialModule.ComputeConditionalPowers(_looks)
+        ApplyFinalStageCount()
+        GroupSequentialModule.ComputeConditionalPowers(_looks, ParentPanel)
     End Sub
 
     ''' <summary>

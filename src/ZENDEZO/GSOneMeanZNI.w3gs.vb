@@ -21,7 +21,8 @@ Partial Public NotInheritable Class GSOneMeanZNI
     ''' for every delta and its prior power, which the report writes for each look.
     ''' </summary>
     Private Sub ComputePowers()
-        GroupSequentialModule.ComputeConditionalPowers(Looks)
+        ResetStageCounts()
+        GroupSequentialModule.ComputeConditionalPowers(Looks, _panelFrm)
     End Sub
 
     ''' <summary>

@@ -21,7 +21,8 @@ Partial Public NotInheritable Class GSOneMeanZSM
     ''' for every delta and its prior power, which the report writes for each look.
     ''' </summary>
     Private Sub ComputePower()
-        GroupSequentialModule.ComputeConditionalPowers(Looks)
+        ResetFinalStages()
+        GroupSequentialModule.ComputeConditionalPowers(Looks, OwnerPanel)
     End Sub
 
     ''' <summary>

@@ -21,7 +21,8 @@ Partial Public NotInheritable Class GSOnePoisson
     ''' for every delta and its prior power, which the report writes for each look.
     ''' </summary>
     Private Sub FinishBoundaries()
-        GroupSequentialModule.ComputeConditionalPowers(Looks)
+        SetFinalStageCount()
+        GroupSequentialModule.ComputeConditionalPowers(Looks, _panelForm)
     End Sub
 
     ''' <summary>

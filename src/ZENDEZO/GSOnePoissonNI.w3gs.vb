@@ -21,7 +21,8 @@ Partial Public NotInheritable Class GSOnePoissonNI
     ''' for every delta and its prior power, which the report writes for each look.
     ''' </summary>
     Private Sub ComputePowerCurves()
-        GroupSequentialModule.ComputeConditionalPowers(_looks)
+        SetFinalStages()
+        GroupSequentialModule.ComputeConditionalPowers(_looks, _panelForm)
     End Sub
 
     ''' <summary>

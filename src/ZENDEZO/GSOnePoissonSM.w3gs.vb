@@ -21,7 +21,8 @@ Partial Public NotInheritable Class GSOnePoissonSM
     ''' for every delta and its prior power, which the report writes for each look.
     ''' </summary>
     Private Sub ComputeCriticalPowers()
-        GroupSequentialModule.ComputeConditionalPowers(_lookTypes)
+        SetFinalStages()
+        GroupSequentialModule.ComputeConditionalPowers(_lookTypes, _panelForm)
     End Sub
 
     ''' <summary>

@@ -21,7 +21,8 @@ Partial Public NotInheritable Class GSOnePropNI
     ''' for every delta and its prior power, which the report writes for each look.
     ''' </summary>
     Private Sub ComputePowerBounds()
-        GroupSequentialModule.ComputeConditionalPowers(_looks)
+        SetFinalStage()
+        GroupSequentialModule.ComputeConditionalPowers(_looks, _panelForm)
     End Sub
 
     ''' <summary>

@@ -21,7 +21,8 @@ Partial Public NotInheritable Class GSOnePropSM
     ''' for every delta and its prior power, which the report writes for each look.
     ''' </summary>
     Private Sub ComputePowerBoundaries()
-        GroupSequentialModule.ComputeConditionalPowers(_looks)
+        SetFinalStages()
+        GroupSequentialModule.ComputeConditionalPowers(_looks, _hostPanel)
     End Sub
 
     ''' <summary>

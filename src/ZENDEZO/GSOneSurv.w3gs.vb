@@ -21,7 +21,8 @@ Partial Public NotInheritable Class GSOneSurv
     ''' for every delta and its prior power, which the report writes for each look.
     ''' </summary>
     Private Sub RunBoundaryCalculations()
-        GroupSequentialModule.ComputeConditionalPowers(Looks)
+        SetFinalStages()
+        GroupSequentialModule.ComputeConditionalPowers(Looks, _panelForm)
     End Sub
 
     ''' <summary>

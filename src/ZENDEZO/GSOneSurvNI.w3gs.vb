@@ -21,7 +21,8 @@ Partial Public NotInheritable Class GSOneSurvNI
     ''' for every delta and its prior power, which the report writes for each look.
     ''' </summary>
     Private Sub ComputeBoundaryPowers()
-        GroupSequentialModule.ComputeConditionalPowers(Looks)
+        SetFinalStages()
+        GroupSequentialModule.ComputeConditionalPowers(Looks, PanelForm)
     End Sub
 
     ''' <summary>

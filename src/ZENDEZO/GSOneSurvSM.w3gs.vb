@@ -21,7 +21,8 @@ Partial Public NotInheritable Class GSOneSurvSM
     ''' for every delta and its prior power, which the report writes for each look.
     ''' </summary>
     Private Sub ComputePowerBounds()
-        GroupSequentialModule.ComputeConditionalPowers(Looks)
+        SetFinalStageCounts()
+        GroupSequentialModule.ComputeConditionalPowers(Looks, _panelForm)
     End Sub
 
     ''' <summary>

@@ -280,6 +280,7 @@ Partial Public NotInheritable Class GSTwoMeans
         Else
             MaximumSubjects = 2
         End If
+        _looks(0).CIAlpha = 1 - UpperLimit / 100
         StudyLabel = ListSamples.FormatNumberValue(UpperLimit, StringTable.ReadString(119942))
 
         _looks(0).NumStages = NumLooks

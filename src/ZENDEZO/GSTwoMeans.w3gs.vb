@@ -21,7 +21,8 @@ Partial Public NotInheritable Class GSTwoMeans
     ''' for every delta and its prior power, which the report writes for each look.
     ''' </summary>
     Private Sub FixBoundaryFlip()
-        GroupSequentialModule.ComputeConditionalPowers(_looks)
+        SetFinalStages()
+        GroupSequentialModule.ComputeConditionalPowers(_looks, _panel)
     End Sub
 
     Private Sub DropRepeatAnalysesForLine()

@@ -21,7 +21,8 @@ Partial Public NotInheritable Class GSTwoMeansSM
     ''' for every delta and its prior power, which the report writes for each look.
     ''' </summary>
     Private Sub ComputeCrossingPowers()
-        GroupSequentialModule.ComputeConditionalPowers(_looks)
+        ApplyFinalStages()
+        GroupSequentialModule.ComputeConditionalPowers(_looks, PlotPanel)
     End Sub
 
     ''' <summary>

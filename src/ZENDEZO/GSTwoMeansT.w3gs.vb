@@ -21,7 +21,8 @@ Partial Public NotInheritable Class GSTwoMeansT
     ''' for every delta and its prior power, which the report writes for each look.
     ''' </summary>
     Private Sub CalculatePower()
-        GroupSequentialModule.ComputeConditionalPowers(_looks)
+        SetFinalStages()
+        GroupSequentialModule.ComputeConditionalPowers(_looks, _panelForm)
     End Sub
 
     ''' <summary>

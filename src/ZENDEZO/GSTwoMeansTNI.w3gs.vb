@@ -21,7 +21,8 @@ Partial Public NotInheritable Class GSTwoMeansTNI
     ''' for every delta and its prior power, which the report writes for each look.
     ''' </summary>
     Private Sub ComputePowerBoundaries()
-        GroupSequentialModule.ComputeConditionalPowers(_looks)
+        SetFinalStageCount()
+        GroupSequentialModule.ComputeConditionalPowers(_looks, _outputPanel)
     End Sub
 
     ''' <summary>

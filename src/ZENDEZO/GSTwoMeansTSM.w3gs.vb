@@ -21,7 +21,8 @@ Partial Public NotInheritable Class GSTwoMeansTSM
     ''' for every delta and its prior power, which the report writes for each look.
     ''' </summary>
     Private Sub ComputeBoundaryPowers()
-        GroupSequentialModule.ComputeConditionalPowers(_looks)
+        SetFinalStages()
+        GroupSequentialModule.ComputeConditionalPowers(_looks, Panel)
     End Sub
 
     ''' <summary>

@@ -21,7 +21,8 @@ Partial Public NotInheritable Class GSTwoPoissons
     ''' for every delta and its prior power, which the report writes for each look.
     ''' </summary>
     Private Sub OutputRoutine()
-        GroupSequentialModule.ComputeConditionalPowers(_looks)
+        SetFinalStages()
+        GroupSequentialModule.ComputeConditionalPowers(_looks, PanelForm)
     End Sub
 
     ''' <summary>

@@ -21,7 +21,8 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
     ''' for every delta and its prior power, which the report writes for each look.
     ''' </summary>
     Private Sub ComputeCrossingPower()
-        GroupSequentialModule.ComputeConditionalPowers(_looks)
+        ResetFinalStages()
+        GroupSequentialModule.ComputeConditionalPowers(_looks, PanelForm)
     End Sub
 
     ''' <summary>

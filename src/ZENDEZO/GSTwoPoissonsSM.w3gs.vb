@@ -21,7 +21,8 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
     ''' for every delta and its prior power, which the report writes for each look.
     ''' </summary>
     Private Sub ComputeCriticalPowers()
-        GroupSequentialModule.ComputeConditionalPowers(_looks)
+        SetFinalStages()
+        GroupSequentialModule.ComputeConditionalPowers(_looks, _panelForm)
     End Sub
 
     Private Sub AdjZEminus()

@@ -21,7 +21,8 @@ Partial Public NotInheritable Class GSTwoPropsSM
     ''' for every delta and its prior power, which the report writes for each look.
     ''' </summary>
     Private Sub ComputePowerCurves()
-        GroupSequentialModule.ComputeConditionalPowers(_looks)
+        SetFinalStageCount()
+        GroupSequentialModule.ComputeConditionalPowers(_looks, _panelForm)
     End Sub
 
     ''' <summary>

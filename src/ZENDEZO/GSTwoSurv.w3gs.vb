@@ -15,7 +15,8 @@ Partial Public NotInheritable Class GSTwoSurv
     ''' for every delta and its prior power, which the report writes for each look.
     ''' </summary>
     Private Sub FinishBoundaries()
-        GroupSequentialModule.ComputeConditionalPowers(_looks)
+        SetFinalStageCounts()
+        GroupSequentialModule.ComputeConditionalPowers(_looks, PanelForm)
     End Sub
 
     ''' <summary>

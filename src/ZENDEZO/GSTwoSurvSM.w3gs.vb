@@ -21,7 +21,8 @@ Partial Public NotInheritable Class GSTwoSurvSM
     ''' for every delta and its prior power, which the report writes for each look.
     ''' </summary>
     Private Sub ComputeStagePower()
-        GroupSequentialModule.ComputeConditionalPowers(_looks)
+        SetFinalStageCounts()
+        GroupSequentialModule.ComputeConditionalPowers(_looks, _panelForm)
     End Sub
 
     ''' <summary>
