@@ -166,10 +166,11 @@ Public Class GroupSequentialTests
     ''' <summary>
     ''' A design whose first look holds data (ProcedureRun.FirstLookDesignPanel), the level names
     ''' (327, 328) empty, the margin 0.1 (336) of the designs of proportions and counts. Runs procId's entry
-    ''' as PanelFrm dispatches it, and gives the report text.
+    ''' as PanelFrm dispatches it, and gives the report text; the full report (315 = 0) when asked.
     ''' </summary>
-    Private Shared Function RunFirstLook(ByVal procId As Integer, ByVal values() As Double, ByVal groups() As Double, ByVal planned1 As String, ByVal planned2 As String, ByVal n As String) As String
+    Private Shared Function RunFirstLook(ByVal procId As Integer, ByVal values() As Double, ByVal groups() As Double, ByVal planned1 As String, ByVal planned2 As String, ByVal n As String, Optional ByVal fullReport As Boolean = False) As String
         Dim panel As ZENDEZO.PanelFrm = ProcedureRun.FirstLookDesignPanel(values, groups, planned1, planned2, n)
+        If fullReport Then panel.PanelObjects(315).V(0) = 0
         panel.PanelObjects(327).V(0) = ""
         panel.PanelObjects(328).V(0) = ""
         panel.PanelObjects(336).V(0) = "0.1"
@@ -235,6 +236,18 @@ Public Class GroupSequentialTests
         Dim report As String = RunFirstLook(procId, {1, 3, 2, 4, 0, 2, 1, 3}, {1, 1, 1, 1, 2, 2, 2, 2}, "1", "0", "50")
         Assert.Contains("1442.51.51.290994448735811.2909944487358110.707106781186548]", report)
         Assert.Contains("11.4142135623730900.08]", report)
+    End Sub
+
+    ''' <summary>
+    ''' The full report of 500 (GSTwoMeans) at the same first look ends with the final look's row:
+    ''' look, Diff, the interval, Delta0 (not filled), the level.
+    ''' </summary>
+    <Fact>
+    Public Sub TwoMeansFullReportGivesTheFirstLookInterval()
+        ' At a first look the stage-wise interval is the fixed-sample one: Diff 1 -/+ z(0.975)
+        ' 1.959964 x SE 0.7071068 = -0.3859 and 2.3859, at the 95 % of slot 142.
+        Dim report As String = RunFirstLook(500, {1, 3, 2, 4, 0, 2, 1, 3}, {1, 1, 1, 1, 2, 2, 2, 2}, "1", "0", "50", True)
+        Assert.Contains("11-0.3859038243499682.38590382434997095%]", report)
     End Sub
 
     ''' <summary>
