@@ -20,11 +20,10 @@ Partial Module GroupSequentialModule
     ''' -10 (lower), which no statistic crosses. At complete information (t = 1) the power is 1 when Z
     ''' lies beyond a boundary, else 0; a missing Z (-1.7E+308) gives 0.
     ''' The final look (looks(0).NumStagesFinal, which each class sets just before this call, when it
-    ''' holds data) also gets its interval: CIAlpha
-    ''' from look 0 (1 - the level of slot 142 / 100, as the class stores it), CILevelB = 1 - CIAlpha,
-    ''' PValueLowerOrUpper = its alternative (1 lower, 2 upper), and DeltaCI from
-    ''' ComputeLookInterval on the efficacy side; the designs holding BH also get DeltaCI2 and
-    ''' CILevelB2 from the BH side, mirrored.
+    ''' holds data) also gets its interval: CIAlpha from look 0 (1 - the level of slot 142 / 100, as
+    ''' the class stores it), CILevelB = 1 - CIAlpha, PValueLowerOrUpper = its alternative (1 lower,
+    ''' 2 upper), and DeltaCI from ComputeLookInterval on the efficacy side; the designs holding BH
+    ''' also get DeltaCI2 and CILevelB2 from the BH side, mirrored.
     ''' </summary>
     Friend Sub ComputeConditionalPowers(ByVal looks() As LookType, ByVal panel As ZENDEZO.PanelFrm)
         Dim numStages As Integer = looks(0).NumStages
@@ -32,13 +31,13 @@ Partial Module GroupSequentialModule
         Dim numDels As Integer = looks(0).NumDels
         Dim finalBound = Function(bounds() As Double, missing As Double) _
             If(bounds IsNot Nothing AndAlso numStages <= UBound(bounds), bounds(numStages), missing)
+        ' The efficacy side follows BE.TestDirection as the boundaries were stored (1 upper, 0
+        ' lower); designs 2, 3, 5, 6, 8 and 9 also hold the other side in BH, designs 1, 4 and 7
+        ' hold none.
+        Dim hasOtherSide As Boolean = (looks(0).GSDesign Mod 3 <> 1)
 
         For look As Integer = 0 To lastLook
             ReDim looks(look).CPwr(numDels)
-            ' The efficacy side follows BE.TestDirection as the boundaries were stored (1 upper, 0
-            ' lower); designs 2, 3, 5, 6, 8 and 9 also hold the other side in BH, designs 1, 4 and 7
-            ' hold none.
-            Dim hasOtherSide As Boolean = (looks(0).GSDesign Mod 3 <> 1)
             Dim hi, lo As Double
             If looks(look).BE.TestDirection = 1 Then
                 hi = finalBound(looks(look).BE.HiBndZ, 10)
@@ -90,7 +89,7 @@ Partial Module GroupSequentialModule
                 .PValueLowerOrUpper = .AlternativeHypo
                 Dim up As Boolean = (.BE.TestDirection = 1)
                 Dim effBnd() As Double = If(up, .BE.HiBndZ, .BE.LoBndZ)
-                Dim harmBnd() As Double = If(looks(0).GSDesign Mod 3 <> 1, If(up, .BH.LoBndZ, .BH.HiBndZ), Nothing)
+                Dim harmBnd() As Double = If(hasOtherSide, If(up, .BH.LoBndZ, .BH.HiBndZ), Nothing)
                 .DeltaCI = ComputeLookInterval(looks(f), f, effBnd, harmBnd, If(up, 1, -1), panel)
                 If harmBnd IsNot Nothing Then
                     .CILevelB2 = .CILevelB
