@@ -16,7 +16,6 @@ Partial Public NotInheritable Class GSOneMeanT
     ''' ShowErrorMessage.
     ''' </summary>
     Friend Sub LoadGroupSequentialDesign(ByRef iSamp As Integer, ByRef A() As PanelObjType, ByRef F As PanelFrm)
-        Dim ConfLevel As Double
         Dim Fin As Integer
         Dim NumSim As Integer
         Dim i As Integer
@@ -295,7 +294,7 @@ Partial Public NotInheritable Class GSOneMeanT
             Precision = 2
         End If
         ' For example, an UpperLimit of 95 gives 0.05.
-        ConfLevel = 1 - UpperLimit / 100
+        _looks(0).CIAlpha = 1 - UpperLimit / 100
         _sampleName = ListSamples.FormatNumberValue(UpperLimit, StringTable.ReadString(119942))
         _looks(0).NumStages = kInfo
 

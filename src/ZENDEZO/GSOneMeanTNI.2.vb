@@ -19,7 +19,6 @@ Partial Public NotInheritable Class GSOneMeanTNI
 		Dim ProcNum As Integer = 523
 		Dim NumLooks As Integer
 		Dim RptPct As Integer
-		Dim BetaVal As Double
 		Dim RptCol As Integer
 		Dim LastStage As Integer
 		Dim Zs, Zt As Double
@@ -283,8 +282,8 @@ Partial Public NotInheritable Class GSOneMeanTNI
 		Else
 			_maxStages = 2
 		End If
-		' The limit is entered as a percent. For example, 90 gives BetaVal 0.1.
-		BetaVal = 1 - _upperLimit / 100
+		' The limit is entered as a percent. For example, 90 gives CIAlpha 0.1.
+		_looks(0).CIAlpha = 1 - _upperLimit / 100
 		TreatmentLabel = ListSamples.FormatNumberValue(_upperLimit, StringTable.ReadString(119942))
 		_looks(0).NumStages = NumLooks
 

@@ -292,6 +292,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 			MaxSubjects = 2
 		End If
 
+		_looks(0).CIAlpha = 1 - Significance / 100
 		_reportTitle = ListSamples.FormatNumberValue(Significance, StringTable.ReadString(119942))
 
 		_looks(0).NumStages = maxLooks

@@ -10,7 +10,6 @@ Partial Public NotInheritable Class GSOneMeanZ
     ''' </summary>
     Friend Sub RunGroupSequentialAnalysis(ByRef procIndex As Integer, ByRef objects() As Reporting2.PanelObjType, ByRef form As PanelFrm)
 
-        Dim confidenceFraction As Double
         Dim plotOption As Integer
         Dim lastCheckedStage As Integer
         Dim procedureCode As Integer = 517
@@ -275,7 +274,7 @@ Partial Public NotInheritable Class GSOneMeanZ
         Else
             MinimumSampleSize = 2
         End If
-        confidenceFraction = 1 - ExpectedMean / 100
+        _looks(0).CIAlpha = 1 - ExpectedMean / 100
         _designName = ListSamples.FormatNumberValue(ExpectedMean, StringTable.ReadString(119942))
         _looks(0).NumStages = numStages
 

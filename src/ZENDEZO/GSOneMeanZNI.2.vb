@@ -309,7 +309,7 @@ Partial Public NotInheritable Class GSOneMeanZNI
             Height = 2
         End If
 
-        Dim CurrentPower As Double = 1 - Margin / 100
+        Looks(0).CIAlpha = 1 - Margin / 100
         _outcomeLabel = ListSamples.FormatNumberValue(Margin, StringTable.ReadString(119942))
         Looks(0).NumStages = Nstages
         ' Every design builds its spending functions before any computation, and any error text

@@ -293,6 +293,7 @@ Namespace ZENDEZO
             Else
                 YAxisIndex = 2
             End If
+            Looks(0).CIAlpha = 1 - UpperLimit / 100
             StudyTitle = ListSamples.FormatNumberValue(UpperLimit, StringTable.ReadString(119942))
             Looks(0).NumStages = numStages
 

@@ -11,7 +11,6 @@ Partial Public NotInheritable Class GSOneProp
 	''' runtime errors show a generic message. The wait cursor is reset on every exit.
 	''' </summary>
 	Friend Sub LoadDesign(ByRef NumReports As Integer, ByRef RepSelect() As Reporting2.PanelObjType, ByRef PanelForm As PanelFrm)
-		Dim Ratio As Double
 		Dim ConfLevel As Integer
 		Dim Max As Integer
 
@@ -276,8 +275,8 @@ Partial Public NotInheritable Class GSOneProp
 		Else
 			RandomSeed = 2
 		End If
-		' Example: a MaximumDifference of 20 gives a Ratio of 0.8.
-		Ratio = 1 - MaximumDifference / 100
+		' Example: a MaximumDifference of 20 gives a CIAlpha of 0.8.
+		_looks(0).CIAlpha = 1 - MaximumDifference / 100
 		_label = ListSamples.FormatNumberValue(MaximumDifference, StringTable.ReadString(119942))
 
 		' This must be set before the spending-function calls, which receive NumStages.

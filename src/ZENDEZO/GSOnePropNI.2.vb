@@ -7,7 +7,6 @@ Namespace ZENDEZO
 			ByRef panelObjects() As Reporting2.PanelObjType, _
 			ByRef panelForm As PanelFrm _
 		)
-			Dim i As Double
 			Dim j As Integer
 			Dim lastStage As Integer
 			Dim sigmaCount As Integer
@@ -309,7 +308,7 @@ Namespace ZENDEZO
 				LineWidth = 2
 			End If
 
-			i = 1.0# - (UpperLimit / 100.0#)
+			_looks(0).CIAlpha = 1.0# - (UpperLimit / 100.0#)
 			'Report Maximum Sample Size 
 			_title = ListSamples.FormatNumberValue(UpperLimit, StringTable.ReadString(119942))
 			_looks(0).NumStages = numStages

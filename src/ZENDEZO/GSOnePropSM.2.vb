@@ -287,6 +287,7 @@ Partial Public NotInheritable Class GSOnePropSM
         Else
             FontSize = 2
         End If
+        _looks(0).CIAlpha = 1 - UpperLimit / 100
         _studyLabel = Reporting.ListSamples.FormatNumberValue(UpperLimit, Reporting.StringTable.ReadString(119942))
 
         _looks(0).NumStages = r
