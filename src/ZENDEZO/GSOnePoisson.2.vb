@@ -288,6 +288,7 @@ Namespace ZENDEZO
             Else
                 TotalRows = 2
             End If
+            Looks(0).CIAlpha = 1 - UpperBound / 100
             DesignLabel = ListSamples.FormatNumberValue(UpperBound, StringTable.ReadString(119942))
 
             Looks(0).NumStages = DialogPtr

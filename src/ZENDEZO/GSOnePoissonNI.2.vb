@@ -24,7 +24,6 @@ Partial Public NotInheritable Class GSOnePoissonNI
 		Dim j As Integer
 		Dim k As Integer
 		Dim NIncToTry As Integer
-		Dim MinN As Double
 		Dim istage As Integer
 		Dim mtype As Integer
 		Dim factorSpec As Object
@@ -336,7 +335,7 @@ Partial Public NotInheritable Class GSOnePoissonNI
 			Decimals = 2
 		End If
 		' For example, Ratio 80 gives MinN = 0.2.
-		MinN = 1 - Ratio / 100
+		_looks(0).CIAlpha = 1 - Ratio / 100
 		' This rebuilds the same text as the earlier _studyName assignment from the unchanged
 		' Ratio.
 		_studyName = ListSamples.FormatNumberValue(Ratio, StringTable.ReadString(119942))

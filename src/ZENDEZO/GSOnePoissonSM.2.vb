@@ -12,7 +12,6 @@ Partial Public NotInheritable Class GSOnePoissonSM
     ''' end at FatalErr; run-time errors after the handler is set end at RunErr.
     ''' </summary>
     Friend Sub BuildGroupSequentialDesign(ByRef stage As Integer, ByRef panelObjects As Reporting2.PanelObjType(), ByRef panelForm As PanelFrm)
-        Dim powerNominal As Double
         Dim fixedStages As Integer
         Dim dataStages As Integer
         Dim HEADING1 As Integer = 533
@@ -316,7 +315,7 @@ Partial Public NotInheritable Class GSOnePoissonSM
         End If
 
         ' The upper limit is a percent, so 80 gives 1 - 0.8 = 0.2.
-        powerNominal = 1 - (_upperLimit / 100)
+        _lookTypes(0).CIAlpha = 1 - (_upperLimit / 100)
         _stageLabel = ListSamples.FormatNumberValue(_upperLimit, StringTable.ReadString(119942))
 
         _lookTypes(0).NumStages = numStages

@@ -17,7 +17,6 @@ Partial Public NotInheritable Class GSOneSurv
         ' builds the efficacy, futility and harm boundaries for the chosen design. It then writes
         ' the report. A failed check puts a message in _watermarkText and jumps to L4. A runtime
         ' error after the On Error line goes to L3 and ends at L2.
-        Dim Beta As Double
         Dim ReportOption As Integer
         Dim LastStage As Integer
         Dim ValueCount As Integer
@@ -325,7 +324,7 @@ Partial Public NotInheritable Class GSOneSurv
             _endYear = 2
         End If
         ' Example: 80 gives Beta = 0.2.
-        Beta = 1 - _varianceEstimate / 100
+        Looks(0).CIAlpha = 1 - _varianceEstimate / 100
         _surveyName = ListSamples.FormatNumberValue(_varianceEstimate, StringTable.ReadString(119942))
 
         Looks(0).NumStages = NumStages

@@ -19,7 +19,7 @@ Partial Public NotInheritable Class GSOneSurvNI
 
         Dim NumStgs As Integer, Ptt As Integer, K0 As Integer, K2 As Integer
         Dim MaxCheck As Integer, TestEndCount As Integer
-        Dim BetaLevel As Double, MDesign1 As Double, MDesign2 As Double
+        Dim MDesign1 As Double, MDesign2 As Double
         Dim ICount As Integer, ImDel As Integer, Im As Integer
         Dim NumDeltas As Integer, SampSize1 As Integer, SampSize2 As Integer
         Dim Means0() As Double, Means1() As Double, Means2() As Double
@@ -160,7 +160,7 @@ Partial Public NotInheritable Class GSOneSurvNI
         _fontSize = 0
         If _fontSize = 1 Then _fontSize = 0 Else _fontSize = 2
         ' An entered value of 80 gives 0.2.
-        BetaLevel = 1 - _upperLimit / 100.0#
+        Looks(0).CIAlpha = 1 - _upperLimit / 100.0#
         _nameText = ListSamples.FormatNumberValue(_upperLimit, StringTable.ReadString(119942)) : Looks(0).NumStages = NumStgs
 
         ' The two numeric arguments choose the bound. (1, 0) builds efficacy into BE, (1, 1) harm

@@ -12,7 +12,6 @@ Partial Public NotInheritable Class GSOneSurvSM
     ''' </summary>
     Friend Sub SMBtn(ByRef BtnNum As Integer, ByRef PType() As Reporting2.PanelObjType, ByRef PFrm As PanelFrm)
 
-        Dim nomAl As Double
         Dim studyDur As Integer
         Dim lastStage As Integer
         Dim timeCount As Integer
@@ -335,7 +334,7 @@ Partial Public NotInheritable Class GSOneSurvSM
                 _precisionDigits = 2
             End If
 
-            nomAl = 1.0# - _maxValue / 100.0#
+            Looks(0).CIAlpha = 1.0# - _maxValue / 100.0#
             ScenarioLabel = ListSamples.FormatNumberValue(_maxValue, StringTable.ReadString(119942))
             Looks(0).NumStages = SmtL1
 

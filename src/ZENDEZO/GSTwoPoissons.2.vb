@@ -16,7 +16,6 @@ Partial Public NotInheritable Class GSTwoPoissons
 	Friend Sub BuildStageDesign(ByRef NoOutput As Integer, ByRef PanelObj() As Reporting2.PanelObjType, ByRef PanelFrm As PanelFrm)
 
         Dim ProcNum As Integer = 528
-        Dim Beta As Double
         Dim NumDosesDesign As Integer
         Dim SegCnt As Integer
         Dim SegLen As Integer
@@ -288,7 +287,7 @@ Partial Public NotInheritable Class GSTwoPoissons
         End If
 
         ' For example, Inflation 80 gives Beta 0.2.
-        Beta = 1 - Inflation / 100
+        _looks(0).CIAlpha = 1 - Inflation / 100
         TitleText = ListSamples.FormatNumberValue(Inflation, StringTable.ReadString(119942))
         _looks(0).NumStages = NumStg
 

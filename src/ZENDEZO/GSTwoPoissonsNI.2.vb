@@ -13,7 +13,6 @@ Namespace ZENDEZO
         ''' runtime errors end at L3. Both paths reset the cursor.
         ''' </summary>
         Friend Sub ComputeGroupSequentialDesign(ByRef procId As Integer, ByRef panelItems() As Reporting2.PanelObjType, ByRef frm As PanelFrm)
-            Dim Alpha As Double
             Dim NumBetaValues As Integer
             Dim LastStage As Integer
             Dim ForceFromUser As Integer = 529
@@ -321,7 +320,7 @@ Namespace ZENDEZO
             End If
 
             ' Example: a level of 95 gives 1 − 95/100 = 0.05.
-            Alpha = 1 - UpperLimit / 100
+            _looks(0).CIAlpha = 1 - UpperLimit / 100
             Me._sampleName = ListSamples.FormatNumberValue(UpperLimit, StringTable.ReadString(119942))
 
             ' Set before the spending builders, which receive it as the stage count.

@@ -12,7 +12,6 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
     ''' Under.
     ''' </summary>
     Friend Sub BuildGroupSequentialDesign(ByRef pTitleNum As Integer, ByRef pOptions() As Reporting2.PanelObjType, ByRef pPanelFrm As PanelFrm)
-        Dim ZomErrorI As Double
         Dim NumMeanSamp As Integer
         Dim StageMC As Integer
         Dim NumDor As Integer
@@ -300,7 +299,7 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
             _precisionDigits = 2
         End If
         ' The value is the complement of a percentage. For example, 95 gives 1 - 0.95 = 0.05.
-        ZomErrorI = 1.0# - (_exposureTwo / 100.0#)
+        _looks(0).CIAlpha = 1.0# - (_exposureTwo / 100.0#)
         ReportTitle = ListSamples.FormatNumberValue(_exposureTwo, StringTable.ReadString(119942))
         _looks(0).NumStages = stageTotal
         ' Each call fills one boundary set of _looks(0): BE always, BH for designs 3, 6 and 9, BFE
