@@ -261,7 +261,7 @@ Partial Public NotInheritable Class GrdFrm
         Call UpdateStatusForSelection()
         Call ApplyFocusRenderers(_activeViewKind)
     End Sub
-    Friend Sub OnSheetViewChanged(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.SheetViewEventArgs) Handles PreviewSpread.Change
+    Friend Sub OnSheetViewChanged(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.SheetViewEventArgs) Handles Sheet.CellChanged
         'Save the row and column and information whenever a new cell has been selected or the user leaves the spreadsheet.
         If Not GlobalSettings.IsPValueShown Then
             ' GrdFrmLoadedFlag also guards against re-entry. It is cleared around the write below,

@@ -25,6 +25,33 @@ Public Class DataDialogsTests
     End Sub
 
     ''' <summary>
+    ''' After the window's Load (run as far as the hidden-store wall; the flag it sets at its end is
+    ''' set here), the user types 5 in row 1 of X4 and then 8 in row 3 of X5: Edit > Undo empties
+    ''' the cell typed last and leaves the first, and Edit > Redo (ExecuteEditCommand 33) puts the
+    ''' 8 back. The Load wires the undo list's refresh, which names the edited cell.
+    ''' </summary>
+    <Fact>
+    Public Sub UndoAfterTypingInTwoCellsTakesBackTheLastAndRedoPutsItBack()
+        Dim grd As ZENDEZO.GrdFrm = ProcedureRun.NewDataFile()
+        Try
+            ProcedureRun.RaiseControlEvent(grd, "OnLoad", EventArgs.Empty)
+        Catch wall As TargetInvocationException When TypeOf wall.InnerException Is MissingMemberException
+        End Try
+        grd.GrdFrmLoadedFlag = True
+        TypeValue(grd, 0, 3, "5")
+        TypeValue(grd, 2, 4, "8")
+
+        grd.ExecuteEditCommand(9)
+        Assert.Equal(5.0, CDbl(grd.Sheet.GetValue(0, 3)))
+        Assert.Null(grd.Sheet.GetValue(2, 4))
+
+        grd.ExecuteEditCommand(33)
+        Assert.Equal(8.0, CDbl(grd.Sheet.GetValue(2, 4)))
+        Assert.Equal(5.0, CDbl(grd.Sheet.GetValue(0, 3)))
+        grd.Dispose()
+    End Sub
+
+    ''' <summary>
     ''' With no filter defined, deleting variable 2 moves variable 3 into its place and leaves the
     ''' deletion as the step Edit > Undo takes back.
     ''' </summary>
