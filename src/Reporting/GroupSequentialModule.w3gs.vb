@@ -100,13 +100,15 @@ Partial Module GroupSequentialModule
     End Sub
 
     ''' <summary>
-    ''' The interval (1 lower, 2 upper) of level look.CILevelB at look stage, in the units of Z over
-    ''' the square root of the look's information InfoVal (Diff's units where Z is Diff over its
-    ''' error and the information one over the squared error), by the stage-wise ordering of
-    ''' PowerBoundaryTools.ComputeConfidenceBounds: far holds the boundaries of the side searched,
-    ''' near those of the other side (Nothing: none, -10). For a side below zero (sign -1) Z and the
-    ''' boundaries are mirrored and the bounds mirrored back. At a first look it is the fixed-sample
-    ''' interval Diff -/+ z(1 - CIAlpha / 2) SE: Diff 1, SE 0.7071068 at 95% gives -0.3859, 2.3859.
+    ''' The interval (1 lower, 2 upper) of level look.CILevelB at look stage, by the stage-wise
+    ''' ordering of PowerBoundaryTools.ComputeConfidenceBounds: far holds the boundaries of the side
+    ''' searched, near those of the other side (Nothing: none, -10). For a side below zero (sign -1)
+    ''' Z and the boundaries are mirrored and the bounds mirrored back. The routine's bounds are in
+    ''' units of Z over the square root of the look's information InfoVal; times that root and the
+    ''' look's own error SDdiff they are in Diff's units, as Z is Diff over SDdiff (the t, proportion
+    ''' and survival designs plan InfoVal from the design's values, not from that error). At a first
+    ''' look it is the fixed-sample interval Diff -/+ z(1 - CIAlpha / 2) SE: Diff 1, SE 0.7071068 at
+    ''' 95% gives -0.3859, 2.3859.
     ''' </summary>
     Private Function ComputeLookInterval(ByVal look As LookType, ByVal stage As Integer, ByVal far() As Double, ByVal near() As Double, ByVal sign As Integer, ByVal panel As ZENDEZO.PanelFrm) As Double()
         Dim hi(stage), lo(stage), bounds(2) As Double
@@ -115,6 +117,9 @@ Partial Module GroupSequentialModule
             lo(k) = If(near Is Nothing, -10, sign * near(k))
         Next k
         PowerBoundaryTools.ComputeConfidenceBounds(look.CILevelB, sign * look.Z, stage, look.InfoVal, lo, hi, 0.0000001, bounds, 200, panel)
+        Dim toDiff As Double = Math.Sqrt(look.InfoVal(stage)) * look.SDdiff
+        bounds(1) = bounds(1) * toDiff
+        bounds(2) = bounds(2) * toDiff
         Return If(sign = 1, bounds, New Double() {0, -bounds(2), -bounds(1)})
     End Function
 

@@ -25,19 +25,14 @@ Public Class DataDialogsTests
     End Sub
 
     ''' <summary>
-    ''' After the window's Load (run as far as the hidden-store wall; the flag it sets at its end is
-    ''' set here), the user types 5 in row 1 of X4 and then 8 in row 3 of X5: Edit > Undo empties
-    ''' the cell typed last and leaves the first, and Edit > Redo (ExecuteEditCommand 33) puts the
-    ''' 8 back. The Load wires the undo list's refresh, which names the edited cell.
+    ''' After the window's Load (DataMenusTests.LoadedDataWindow), the user types 5 in row 1 of X4
+    ''' and then 8 in row 3 of X5: Edit > Undo empties the cell typed last and leaves the first, and
+    ''' Edit > Redo (ExecuteEditCommand 33) puts the 8 back. The Load wires the undo list's refresh,
+    ''' which names the edited cell.
     ''' </summary>
     <Fact>
     Public Sub UndoAfterTypingInTwoCellsTakesBackTheLastAndRedoPutsItBack()
-        Dim grd As ZENDEZO.GrdFrm = ProcedureRun.NewDataFile()
-        Try
-            ProcedureRun.RaiseControlEvent(grd, "OnLoad", EventArgs.Empty)
-        Catch wall As TargetInvocationException When TypeOf wall.InnerException Is MissingMemberException
-        End Try
-        grd.GrdFrmLoadedFlag = True
+        Dim grd As ZENDEZO.GrdFrm = DataMenusTests.LoadedDataWindow()
         TypeValue(grd, 0, 3, "5")
         TypeValue(grd, 2, 4, "8")
 

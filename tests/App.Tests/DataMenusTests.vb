@@ -124,7 +124,7 @@ Public Class DataMenusTests
     ''' The data window with a new data file (ProcedureRun.NewDataFile), its Load run as far as the
     ''' hidden-store wall.
     ''' </summary>
-    Private Shared Function LoadedDataWindow() As ZENDEZO.GrdFrm
+    Friend Shared Function LoadedDataWindow() As ZENDEZO.GrdFrm
         Dim grd As ZENDEZO.GrdFrm = ProcedureRun.NewDataFile()
         Try
             GetType(System.Windows.Forms.Form).GetMethod("OnLoad", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grd, {EventArgs.Empty})
