@@ -323,9 +323,9 @@ Module AgreementStatistics
 			' - 1). For scores 0,5,10 it is 5, and the statistic moves 2.5 toward zero.
 			result.TieCorrection = result.TieCorrection / (categoryCount - 1)
 			If result.Statistic > 0 Then
-				result.Statistic = result.Statistic - result.TieCorrection / 2
+				result.Statistic = Math.Max(result.Statistic - result.TieCorrection / 2, 0)
 			ElseIf result.Statistic < 0 Then
-				result.Statistic = result.Statistic + result.TieCorrection / 2
+				result.Statistic = Math.Min(result.Statistic + result.TieCorrection / 2, 0)
 			End If
 		End If
 		If result.StandardDeviation > 0 Then
