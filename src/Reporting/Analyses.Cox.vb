@@ -40,6 +40,10 @@ Partial Friend NotInheritable Class CoxAnalysis
 		Dataset.Alpha2 = 0
 		Dataset.Beta = 0
 		Dataset.Delta = 0
+		Dataset.Gamma = 0
+		Dataset.Epsilon = 0
+		Dataset.WeightColumn = 0
+		Dataset.ColumnWidth = 0
 
 		' Trackers compared with "< .Time" start at -1.7E+308 so the first kept time replaces
 		' them, and those compared with "> .Time" start at +1.7E+308. If no record is kept, they
@@ -166,8 +170,8 @@ Partial Friend NotInheritable Class CoxAnalysis
 							.Weight = 1
 						End If
 
-						' Gamma, Epsilon, WeightColumn and ColumnWidth are not reset here, so they
-						' add to whatever they held before.
+						' Gamma, Epsilon, WeightColumn and ColumnWidth are reset before the row
+						' loop, so they hold only this run's totals.
 						Dataset.Gamma = Dataset.Gamma + .Time * .Weight
 						Dataset.Epsilon = Dataset.Epsilon + .Time0 * .Weight
 
