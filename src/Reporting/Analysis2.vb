@@ -252,9 +252,9 @@ Namespace Reporting
                             ' when k reaches count.
                             table(previousGroup, previousLength) = table(previousGroup, previousLength) + 1
                         End If
-                        If k = count Then
-                            table(currentGroup, runLength) = table(currentGroup, runLength) + 1
-                        End If
+                    End If
+                    If k = count Then
+                        table(currentGroup, runLength) = table(currentGroup, runLength) + 1
                     End If
                 Next
                 ' Sized for every length up to longestRun, then trimmed to lengthCount once the
