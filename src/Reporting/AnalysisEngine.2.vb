@@ -151,6 +151,7 @@ Fatal:
 ErrorFound:
         System.Windows.Forms.Cursor.Current = Cursors.Default
         SeriesModule.ShowFatalMessage(ErrorMessage)
+        If Opt4 = 0 Then AutoReportModule.RestoreOutputView(True)
     End Sub
 
 
