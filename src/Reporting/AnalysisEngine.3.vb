@@ -386,7 +386,7 @@ Namespace Reporting
                             ReDim Flags2(N)
                             PreviousValue = Matrix(RowFinal, ColFinal)
                             MatrixPrintHelpers.CopyRowsThresholded(1, NumRows, 1, NumCols, Matrix, MatrixB, 0)
-                            Counter = 0
+                            Counter = Data.CovariateCount
                             For [Loop] = 1 To Cursor - 1
                                 If UsedFlags([Loop]) > 0 Then
                                     FoundFlag = 1
