@@ -76,7 +76,7 @@ Partial Friend NotInheritable Class AnalysisEngine
         For ColumnPos = 1 To Data.ColumnIndex
             If Variables(ColumnPos).Fixed = -1 Then
                 GroupCount = GroupCount + 1
-                Flat(GroupCount) = ColumnPos
+                If GroupCount <= UBound(Flat) Then Flat(GroupCount) = ColumnPos
             End If
         Next
         ' Fixed factors cannot be combined with a row variable.
