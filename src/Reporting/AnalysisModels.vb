@@ -741,6 +741,7 @@ Module AnalysisModels
             End If
             A.ClusterSizeI = ClusterSizeI
             A.ClusterSizeJ = ClusterSizeJ
+            A.NoClustering = NoClustering
             A.NumColors = NumColors
             A.NumGroups = NumGroups
             A.NumClusters = NumClusters
