@@ -143,6 +143,7 @@ ErrorFree:
 SimpleMlErr:
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
             SeriesModule.ShowFatalMessage(State.StatusString)
+            GoTo DoneLbl
         End Sub
     End Class
 End Namespace
