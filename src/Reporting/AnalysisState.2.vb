@@ -35,11 +35,11 @@ Partial Friend NotInheritable Class AnalysisState
 
 		_dataSet.Depth = SpecialFunctions.ToDouble2(PanelObjects(212).V(0))
 		_dataSet.Bandwidth = SpecialFunctions.ToDouble2(PanelObjects(188).V(0))
-		_dataSet.Checkpoint = Math.Exp(PanelObjects(32).V(0)) + Math.Exp(PanelObjects(29).V(0))
-		If Math.Exp(PanelObjects(27).V(0)) = 1 Or Math.Exp(PanelObjects(33).V(0)) = 1 Then
+		_dataSet.Checkpoint = PanelObjects(32).V(0) + PanelObjects(29).V(0)
+		If PanelObjects(27).V(0) = 1 Or PanelObjects(33).V(0) = 1 Then
 			_dataSet.Retention = 1
 		End If
-		If Math.Exp(PanelObjects(34).V(0)) = 1 Or Math.Exp(PanelObjects(35).V(0)) = 1 Then
+		If PanelObjects(34).V(0) = 1 Or PanelObjects(35).V(0) = 1 Then
 			_dataSet.Retention = 2
 		End If
 		_dataSet.Flag = PanelObjects(26).V(0) + PanelObjects(27).V(0) + PanelObjects(28).V(0) + PanelObjects(29).V(0)
@@ -47,15 +47,15 @@ Partial Friend NotInheritable Class AnalysisState
 		_dataSet.Flag = _dataSet.Flag + PanelObjects(36).V(0) + PanelObjects(37).V(0) + PanelObjects(16).V(0) + PanelObjects(48).V(0)
 		_dataSet.Flag = _dataSet.Flag + PanelObjects(171).V(0) + PanelObjects(172).V(0) + PanelObjects(173).V(0) + PanelObjects(174).V(0)
 		_dataSet.Flag = _dataSet.Flag + PanelObjects(176).V(0) + PanelObjects(175).V(0)
-		_dataSet.Checkpoint = Math.Exp(PanelObjects(173).V(0)) + _dataSet.Checkpoint
+		_dataSet.Checkpoint = PanelObjects(173).V(0) + _dataSet.Checkpoint
 		' Retention 1 from 175 never overwrites a 2 set above, while the 176 check below can
 		' overwrite a 1.
 		If _dataSet.Retention = 0 Then
-			If Math.Exp(PanelObjects(175).V(0)) = 1 Then
+			If PanelObjects(175).V(0) = 1 Then
 				_dataSet.Retention = 1
 			End If
 		End If
-		If Math.Exp(PanelObjects(176).V(0)) = 1 Then
+		If PanelObjects(176).V(0) = 1 Then
 			_dataSet.Retention = 2
 		End If
 		' Any non-zero option among the summed panel values collapses Flag to 1.
