@@ -69,9 +69,9 @@ Partial Friend NotInheritable Class AppraisalRatioReport
             _Colors(4) = Color.Black
 
             _rowValues(5) = ListSamples.FormatNumberValue(NormTestResults(_currentIndex).K2, _ratioFormat.PVals)
-            ' ChooseColor receives the p-value and Alpha together, so the colouring follows the
-            ' current significance level.
-            _Colors(5) = ChooseColor(NormTestResults(_currentIndex).K2, Alpha)
+            ' Column 5 holds the statistic, so it stays black. ChooseColor receives the p-value and
+            ' Alpha together, so the colouring follows the current significance level.
+            _Colors(5) = Color.Black
             _rowValues(6) = ListSamples.FormatNumberValue(NormTestResults(_currentIndex).K2p, _ratioFormat.PVals)
             _Colors(6) = ChooseColor(NormTestResults(_currentIndex).K2p, Alpha)
             _rowValues(7) = Message
