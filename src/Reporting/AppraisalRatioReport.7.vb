@@ -153,6 +153,8 @@ Namespace Reporting
                 If (Constant <> 0) Then
                     ' Mean ratio over Constant: 1.02 / 0.98 gives about 1.041.
                     _rowValues(10) = ListSamples.FormatNumberValue(_meanRatio / Constant, _ratioFormat.PRD)
+                Else
+                    _rowValues(10) = ""
                 End If
 
                 ' The regression slope is shown only when RatioKind is not Ratios. For Ratios a
