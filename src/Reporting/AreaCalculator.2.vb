@@ -184,7 +184,7 @@ Namespace Reporting
                 PrimaryCell.Model.VLab([Step]) = ProcDataHelpers.GetVarDisplayName(PrimaryCell.Model.Vars([Step]), Checkpoint, 0)
                 Values([Step]) = CType(PrimaryCell.Model.Vars([Step]).Var.Clone, Global.Reporting.Values.ValueType)
                 If [Step] = PrimaryCell.Pages Then Values([Step]).InternalType = ZENDEZO.Enums._InternalType.TextOrNumeric
-                If ([Step] > PrimaryCell.Version And [Step] <= (PrimaryCell.Model.NumXVars + PrimaryCell.Retries)) Then Values([Step]).InternalType = ZENDEZO.Enums._InternalType.TextOrNumeric
+                If ([Step] > PrimaryCell.Version And [Step] <= PrimaryCell.Model.NumXVars) Then Values([Step]).InternalType = ZENDEZO.Enums._InternalType.TextOrNumeric
                 If Zoom < PrimaryCell.Model.Vars([Step]).Var.VarNo Then
                     Zoom = PrimaryCell.Model.Vars([Step]).Var.VarNo
                 End If
