@@ -75,11 +75,6 @@ Sub FilterResiduals(ByRef residuals() As Double, ByRef series() As Double, ByRef
 		index = t + offset
 		residuals(index) = series(index)
 		label = ""
-		' An overflow stops the pass, and -100 in sumOfSquares marks the failure.
-		If System.Math.Abs(residuals(index)) > 1.0E+20 Then
-			sumOfSquares = -1.0E+02
-			Return
-		End If
 		For k = 1 To arOrder
 			lagIndex = index - k
 			' The test is on the absolute index, so lags at or below index 0 count as zero.
@@ -93,6 +88,11 @@ Sub FilterResiduals(ByRef residuals() As Double, ByRef series() As Double, ByRef
 				residuals(index) = residuals(index) + maCoefficients(k) * residuals(lagIndex)
 			End If
 		Next
+		' An overflow stops the pass, and -100 in sumOfSquares marks the failure.
+		If System.Math.Abs(residuals(index)) > 1.0E+20 Then
+			sumOfSquares = -1.0E+02
+			Return
+		End If
 		' Backcast residuals feed later lags but are left out of the sum of squares.
 		If t > 0 Then
 			sumOfSquares += residuals(index) * residuals(index)
