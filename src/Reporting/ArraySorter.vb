@@ -117,7 +117,7 @@ Friend Module ArraySorter
 	End Sub
 
 	''' <summary>
-	''' Sorts the characters of text in place by their Asc code, not by culture order; e.g. "cab"
+	''' Sorts the characters of text in place by their AscW code, not by culture order; e.g. "cab"
 	''' becomes "abc".
 	''' </summary>
 	Public Sub SortStringChars(ByRef text As String)
@@ -132,13 +132,13 @@ Friend Module ArraySorter
 		codes = CType(Array.CreateInstance(GetType(Integer), length + 1), Integer())
 
 		For charIndex = 1 To length
-			codes(charIndex) = VB.Asc(VB.Mid(text, charIndex, 1))
+			codes(charIndex) = VB.AscW(VB.Mid(text, charIndex, 1))
 		Next charIndex
 
 		ArgSortInts(0, length, codes, order)
 
 		For outIndex = 1 To length
-			Mid(text, outIndex, 1) = VB.Chr(codes(order(outIndex)))
+			Mid(text, outIndex, 1) = VB.ChrW(codes(order(outIndex)))
 		Next outIndex
 
 		Array.Clear(order, 0, order.Length)
@@ -603,7 +603,7 @@ Friend Module ArraySorter
 				groupEnd = 1
 
 				groupKeys(1) = secondKeys(sortIndex(position))
-			ElseIf firstKeys(sortIndex(position)) = currentKey Then
+			ElseIf KeysEqual(firstKeys(sortIndex(position)), currentKey) Then
 
 				groupEnd = position
 
@@ -662,6 +662,14 @@ Friend Module ArraySorter
 		Next position
 
 	End Sub
+
+	Private Function KeysEqual(ByVal left As Object, ByVal right As Object) As Boolean
+		Try
+			Return left = right
+		Catch ex As InvalidCastException
+			Return False
+		End Try
+	End Function
 
 	''' <summary>
 	''' Unlike most routines here, this range is 0-based: indexes 0..upperIndex are sorted.
