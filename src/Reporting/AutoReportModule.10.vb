@@ -135,9 +135,9 @@ Partial Module AutoReportModule
             If HasDots Then
                 Result = TabWidth
             End If
-            Style = FontStyle.Regular
-            HasBold = False
             For Row = 1 To NumRows
+                Style = FontStyle.Regular
+                HasBold = False
                 For Col = 1 To Cells.GetUpperBound(1)
                     If ContainsTag(Cells(Row, Col), StringTable.ReadString(529810)) Then
                         HasBold = True
@@ -184,6 +184,9 @@ Partial Module AutoReportModule
         Dim NewHeight As Double
         Dim CurrentHeight As Double = G.MeasureString(StringTable.ReadString(306732), CurrentFont).Height
         NewHeight = G.MeasureString(StringTable.ReadString(306732), NewFont).Height
+        G.Dispose()
+        CurrentFont.Dispose()
+        NewFont.Dispose()
         Return Math.Ceiling(NumLines * NewHeight / CurrentHeight)
     End Function
 
