@@ -99,7 +99,7 @@ Namespace Reporting
                     ' / 7.5 = 53.33, stored as 53.
                     width = width * (GetDefaultFontSize() / 7.5)
 
-                    If CStr(item).Length > width Then
+                    If Len(CStr(item)) > width Then
                         ' An over-long first cell is written first as a single-cell row of its
                         ' own, so it appears above this row. No width is passed, so this call
                         ' cannot wrap again. Its value goes through NormalizeBracketed twice: once
