@@ -543,7 +543,7 @@ Partial Module AutoReportModule
         ' With an empty OCols, GetUpperBound(0) is -1, so this loop and the one below do nothing.
         ' NumCol then stays at NumColumns.
         For klm As Integer = 0 To OCols.GetUpperBound(0)
-            NumCol = SpecialFunctions.MeasureWidth(OCols(klm), w.AutoReport.NumColumns)
+            NumCol = Math.Max(NumCol, SpecialFunctions.MeasureWidth(OCols(klm), w.AutoReport.NumColumns))
         Next klm
         Dim NumOld As Integer
         ' When there is no format array yet, NumOld is 0. The loop below therefore starts at 1,
