@@ -231,7 +231,7 @@ Partial Module AutoReportModule
 
                     lastCol = lastCol - 1
 
-                Loop While lastCol > firstCol
+                Loop While lastCol >= firstCol
 
                 ' Counts every printed block across both row and column bands, so a table split
                 ' into 2 row bands and 3 column bands is numbered 1 to 6.
@@ -571,7 +571,7 @@ Partial Module AutoReportModule
                     End Select
                     If (tableExtent <= availableWidth OrElse lastCol <= firstCol) Then Exit Do
                     lastCol = lastCol - 1
-                Loop While lastCol > firstCol
+                Loop While lastCol >= firstCol
                 ' The label prefix is added after the width fitting, so it is not counted in the
                 ' measured table width.
                 If spec.BoldRowLabels <> 0 Then
