@@ -74,7 +74,7 @@ Partial Module AutoReportModule
 
     Public Sub WrapLines(ByVal text As String, ByVal maxWidth As Single, ByRef lineCount As Integer, ByRef lines() As String, Optional ByVal indent As Integer = 0, Optional ByVal style As FontStyle = FontStyle.Regular, Optional ByVal separator As String = "")
         Dim separators() As String
-        Dim textFont As Font
+        Dim textFont As Font = Nothing
         Dim canvas As Graphics
         Dim candidate As String
         Dim partCount As Integer
@@ -84,6 +84,7 @@ Partial Module AutoReportModule
         ' This Graphics is only used to measure text in the report font and is disposed at the
         ' end.
         canvas = GlobalSettings.LastOutputForm.CreateGraphics()
+        Try
         textFont = New Font(GlobalSettings.CurrentTextLine.Font.FontName, GlobalSettings.CurrentTextLine.Font.Size, style)
 
         If VB.UCase(separator) = "'" Then separator = Values.PrimaryText
@@ -181,7 +182,10 @@ Partial Module AutoReportModule
             lines(1) = text
         End If
 
-        canvas.Dispose()
+        Finally
+            If textFont IsNot Nothing Then textFont.Dispose()
+            canvas.Dispose()
+        End Try
 
     End Sub
 
@@ -254,7 +258,7 @@ Partial Module AutoReportModule
                             ' the remaining row lines, so every row line keeps the same cell
                             ' positions.
                             For lineIndex As Integer = cellLineCount + 1 To rowLineCount
-                                rowLines(lineIndex) &= StringTable.ReadString(279731)
+                                rowLines(lineIndex) &= If(cellIndex < cellCount, StringTable.ReadString(279731), "")
                             Next
                         Next
                     Else
