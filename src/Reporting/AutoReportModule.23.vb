@@ -201,6 +201,8 @@ Partial Module AutoReportModule
         Dim textFont As New System.Drawing.Font(GlobalSettings.CurrentTextLine.Font.FontName, CSng(GlobalSettings.CurrentTextLine.Font.Size), style)
 
         Dim textWidth As Single = (g.MeasureString(text, textFont).Width)
+        g.Dispose()
+        textFont.Dispose()
 
         ' Text width is rounded up to whole columns, each the default font size plus 0.5 in print
         ' units. For example, a width of 250 against 120 per column gives 3.
@@ -427,15 +429,15 @@ Partial Module AutoReportModule
                     Next
                 Next
 
-                ' In unformatted mode the first tag is prefixed with the number of lines the row
-                ' now spans.
-                If Not isFormatted Then tags(row, 1) = StringTable.ReadString(532734) & maxLines & tags(row, 1)
-
                 For lineNo As Integer = 1 To maxLines
                     For col As Integer = 1 To colCount
                         If expanded(lineNo, col) <> "" Then tags(row + lineNo - 1, col) = expanded(lineNo, col)
                     Next
                 Next
+
+                ' In unformatted mode the first tag is prefixed with the number of lines the row
+                ' now spans.
+                If Not isFormatted Then tags(row, 1) = StringTable.ReadString(532734) & maxLines & tags(row, 1)
 
                 'CHANGE THE TOTAL NUMBER OF ROW (SO THAT IT TAKES INTO ACCOUNT THE EXPANDED MULTI-LINE HEADINGS
                 rowCount = newRowCount
@@ -485,6 +487,7 @@ Partial Module AutoReportModule
                 Dim maxWidth As Double
                 Dim tag As String
 
+                Try
                 g = GlobalSettings.LastOutputForm.CreateGraphics
                 regularFont = New System.Drawing.Font(GlobalSettings.CurrentTextLine.Font.FontName, CSng(GlobalSettings.CurrentTextLine.Font.Size), FontStyle.Regular)
                 boldFont = New System.Drawing.Font(GlobalSettings.CurrentTextLine.Font.FontName, CSng(GlobalSettings.CurrentTextLine.Font.Size), FontStyle.Bold)
@@ -507,11 +510,16 @@ Partial Module AutoReportModule
                     End If
 
                 Next
+                Finally
+                    If g IsNot Nothing Then g.Dispose()
+                    If regularFont IsNot Nothing Then regularFont.Dispose()
+                    If boldFont IsNot Nothing Then boldFont.Dispose()
+                End Try
 
                 If maxWidth > 0 Then
                     ' The new width is the column's tab plus the widest text, capped at the
                     ' default font size less 0.5 and never below the width passed in.
-                    width = ruler.TB(col - 2) + ChartHelpers.DaysToMinutes(ChartHelpers.FromPrintUnits(CInt(maxWidth)))
+                    width = If(col >= 2, ruler.TB(col - 2), 0) + ChartHelpers.DaysToMinutes(ChartHelpers.FromPrintUnits(CInt(maxWidth)))
                     width = ChartHelpers.MinutesToDays(width)
                     width = Math.Min(width, GetDefaultFontSize() - 0.5)
                     width = Math.Max(oldWidth, width)
@@ -535,6 +543,8 @@ Partial Module AutoReportModule
         ' The tag is stripped from the value first, so only the visible text is measured.
         ExtractTag(text, tag, True, True)
         width = ChartHelpers.FromPrintUnits(CInt(g.MeasureString(CStr(text), textFont).Width))
+        g.Dispose()
+        textFont.Dispose()
         Return width
     End Function
 
