@@ -295,6 +295,8 @@ Partial Module AutoReportModule
                 titleWidth = titleGraphics.MeasureString(title, titleFont).Width 'width of updated input text for title line
             Loop Until titleWidth >= lineWidth 'end while title width less than page width
             title = title & vbTab 'add tab for section title location on right margin
+            titleFont.Dispose()
+            titleGraphics.Dispose()
         End If
         'write text
         AppendFormattedText(title, textStyle)
