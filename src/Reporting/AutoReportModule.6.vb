@@ -165,7 +165,8 @@ Namespace Reporting
 
         Public Function FormatValue(ByVal st As Object, ByVal e As Reporting2.TextFormat, Optional ByVal fmt As String = "") As String
             Dim conv As String
-            conv = FormatValue(st, e.Decimals, "")
+            conv = FormatValue(st, e.Decimals, fmt)
+            FormatValue = conv
         End Function
 
         Public Sub ResetContent(ByVal Font As Reporting2.HeType)
