@@ -136,6 +136,8 @@ Partial Module AutoReportModule
 						If he.AfterLF = 1 And pictureIndex < pictureCount Then
 							If GlobalSettings.CurrentSheetFormat.Anchored + pictureRows > GlobalSettings.CurrentSheetFormat.MaxRowCount Then
 								PrintTitle(he, 1)
+								SetBoldAndUnderline(he, 1, 1)
+
 								AddSectionEntries(title, subtitle, title, caption, he)
 
 								FillLineToWidth(AutoReportModule.LineFit.Start2, 0.0#, he, 0)
