@@ -119,6 +119,10 @@ Partial Module AutoReportModule
 
                         .Dispose()
 
+                        GlobalSettings.OpenOutputForms(Index) = Nothing
+
+                        Index = 0
+
                     End If
 
                 Else
