@@ -165,6 +165,7 @@ Partial Module AxisHelper
                 canvas.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
                 ellipseBounds = New System.Drawing.RectangleF(ellipseLeft, ellipseTop, diameter, diameter)
                 canvas.FillEllipse(ellipseBrush, ellipseBounds)
+                ellipseBrush.Dispose()
                 If symbol.BorderWidth > 0 Then
                     ' The border has its own colour and transparency, separate from the fill. The
                     ' pen is disposed in Finally, so it is released even if DrawEllipse throws.
@@ -177,6 +178,7 @@ Partial Module AxisHelper
                             DirectCast(ellipsePen, System.IDisposable).Dispose()
                         End If
                     End Try
+                    ellipseBrush.Dispose()
                 End If
             Case -15 To -4
                 ' Filled shapes
@@ -373,6 +375,7 @@ Partial Module AxisHelper
                 PlotRenderer3.CreatePolygonPoints(sides, rotation, polygonRadius, centerX, centerY, polygonPoints)
                 canvas.FillPolygon(polygonBrush, polygonPoints)
                 If symbol.BorderWidth > 0 Then
+                    polygonBrush.Dispose()
                     polygonBrush = New System.Drawing.SolidBrush(Drawing.Color.FromArgb(PlotFormFactory.PercentToAlpha(symbol.BorderColorTransparency), symbol.BorderColor))
                     polygonPen = New System.Drawing.Pen(polygonBrush, symbol.BorderWidth)
                     Try
@@ -440,7 +443,7 @@ Partial Module AxisHelper
                 starFill.Bounds.Width = starDiameter
                 starFill.Bounds.X = starLeft
                 starFill.Bounds.Y = starTop
-                PlotRenderer3.CreateFillBrush(PlotFormFactory.PercentToAlpha(symbol.FillTransparency), 1, starFill, starBrush)
+                PlotRenderer3.CreateFillBrush(PlotFormFactory.PercentToAlpha(symbol.FillTransparency), starBrushMode, starFill, starBrush)
                 canvas.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
                 PlotRenderer3.CreatePolygonPoints(starSides, outerAngle, outerRadius, centerX, centerY, outerPoints)
                 PlotRenderer3.CreatePolygonPoints(starSides, innerAngle, innerRadius, centerX, centerY, innerPoints)
@@ -476,6 +479,7 @@ Partial Module AxisHelper
                 End Select
                 canvas.FillPolygon(starBrush, starPoints)
                 If symbol.BorderWidth > 0 Then
+                    starBrush.Dispose()
                     starBrush = New System.Drawing.SolidBrush(Drawing.Color.FromArgb(PlotFormFactory.PercentToAlpha(symbol.BorderColorTransparency), symbol.BorderColor))
                     starPen = New System.Drawing.Pen(starBrush, symbol.BorderWidth)
                     Try
