@@ -383,12 +383,17 @@ Partial Module AxisHelper
         barFill.Bounds.X = x1
         barFill.Bounds.Y = y1
         Dim fillBrush As Brush = New SolidBrush(Color.Wheat)
+        Dim initialBrush As Brush = fillBrush
         PlotRenderer3.CreateFillBrush(PlotFormFactory.PercentToAlpha(transparency), 0, barFill, fillBrush)
+        If initialBrush IsNot fillBrush Then
+            initialBrush.Dispose()
+        End If
         ' AntiAlias stays set on canvas after this returns and affects later drawing on the same
         ' Graphics.
         canvas.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.AntiAlias
         Dim area As New RectangleF(x1, y1, barFill.Bounds.Width, barFill.Bounds.Height)
         canvas.FillEllipse(fillBrush, area)
+        fillBrush.Dispose()
     End Sub
     Friend Sub FillEllipseGroup(ByVal groupNumber As Integer, ByVal fills As LegendStructures.FillGroupsStructure, ByVal topLeft As Point, ByVal bottomRight As Point, ByRef canvas As Graphics)
         Dim format As LegendStructures.FillFormatStructure = SelectFillFormat(groupNumber, fills)
