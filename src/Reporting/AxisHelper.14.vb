@@ -63,6 +63,8 @@ Partial Friend Module AxisHelper
                 If NextAboveXLo And NextBelowXHi And NextAboveYLo And NextBelowYHi Then
                     NextInside = True
                 End If
+            Else
+                Continue For
             End If
             ' The rectangle is convex, so a segment with both ends inside cannot cross an edge and
             ' needs no intersection tests.
