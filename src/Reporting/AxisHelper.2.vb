@@ -356,6 +356,7 @@ Partial Module AxisHelper
          g3d.DrawLine(lineA, x1 + y2 + shift, y1 + x2, x1, y1 + x2)
          line.Style.Width = tempWidth
       End If
+      lineA.Dispose()
    End Sub
 
    Friend Sub DrawBoxOutline(ByVal line As LineGroupsStructure, ByVal axX1 As Integer,
@@ -531,6 +532,7 @@ Partial Module AxisHelper
             End If
          End Try
       End If
+      fillA.Dispose()
    End Sub
 End Module
 End Namespace
