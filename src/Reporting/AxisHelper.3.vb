@@ -55,7 +55,7 @@ Partial Module AxisHelper
 			radians = (angle * 3.14159265358979) / 180
 			cosAngle = System.Math.Cos(radians)
 			Dim sinAngle As Double = System.Math.Sin(radians)
-			Dim pointX As Double = startPoint.X + radiusX + (radiusX * cosAngle * cosRotation - radiusY * sinAngle * sinRotation)
+			Dim pointX As Double = Math.Min(startPoint.X, endPoint.X) + radiusX + (radiusX * cosAngle * cosRotation - radiusY * sinAngle * sinRotation)
 			Dim pointY As Double = startPoint.Y + direction * radiusY + (radiusX * cosAngle * sinRotation + radiusY * sinAngle * cosRotation)
 			ChartRenderer2.SetPoint(points(pointIndex - 1), False, CInt(pointX), CInt(pointY), bounds)
 		Next pointIndex
@@ -633,8 +633,7 @@ Partial Module AxisHelper
 		linePoints.Y1 = linePoints.BY1
 		linePoints.Y2 = linePoints.BY2
 
-		' A zero or negative width draws nothing and disposes nothing. The pen is left to the
-		' collector.
+		' A zero or negative width draws nothing. The pen is still disposed below.
 		If (lineFormat.Style.Width > 0) Then
 
 			Dim capInset As Single
@@ -665,6 +664,8 @@ Partial Module AxisHelper
 			DrawSmoothPolyline(3, New Point() {New Point(CInt(fromX), CInt(fromY)), New Point(CInt(atX), CInt(fromY)), New Point(CInt(atX), CInt(toY)), New Point(CInt(toX), CInt(toY))}, linePen, canvas)
 
 		End If
+
+		linePen.Dispose()
 
 	End Sub
 
