@@ -57,6 +57,7 @@ Partial Module AxisHelper
                 DrawSmoothPolyline(3, StepPoints, LinePen, g)
             End If
         End If
+        LinePen.Dispose()
     End Sub
 
     Friend Sub DrawGroupedLine(ByVal Group As Integer, ByVal X1 As Integer, ByVal Y1 As Integer, ByVal X2 As Integer, ByVal Y2 As Integer, ByVal Direction As Integer, ByRef Groups As LineGroupsStructure, ByRef g As Graphics)
@@ -136,6 +137,7 @@ Partial Module AxisHelper
                     End If
             End Select
         End If
+        LinePen.Dispose()
     End Sub
 
     ''' <summary>
@@ -195,6 +197,7 @@ Partial Module AxisHelper
                     End If
             End Select
         End If
+        LinePen.Dispose()
     End Sub
 
     Friend Sub DrawGroupedDirectionalLine(ByVal Group As Integer, ByVal X1 As Integer, ByVal X2 As Integer, ByVal Y1 As Integer, ByVal Y2 As Integer, ByVal Direction As Integer, ByRef Groups As LineGroupsStructure, ByRef g As Graphics)
