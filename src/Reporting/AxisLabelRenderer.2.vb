@@ -163,8 +163,8 @@ Partial Module AxisLabelRenderer
                         '   Adjust size of symbols for ZVar
                         If ProbPlot.PlotData.RadiusVar > 0 Then
                             If ProbPlot.PlotData.ZMax - ProbPlot.PlotData.ZMin = 0 Then
-                                ProbPlot.PlotData.ZMax = 0
-                                ProbPlot.PlotData.ZMin = 100
+                                DEnds = 0
+                                BegVal = 100
                             Else
                                 ' Maps Z linearly onto the symbol percent range. Example:
                                 ' RadiusPctMin 50, RadiusPctMax 200, ZMin 0, ZMax 10 gives DEnds
