@@ -327,7 +327,7 @@ Partial Module AxisLabelRenderer
                 Call PlotRenderer3.FillTemplateText(Prob.Legend.Label2, ProbIn.SPL)
 
 
-                If Worker.CancellationPending Then Exit Sub
+                If Worker.CancellationPending Then GoTo RestoreLabels
 
                 Call PlotRenderer3.ComputeAxisRange(Prob.Axis(0))
                 Call PlotRenderer3.ComputeAxisRange(Prob.Axis(1))
@@ -398,7 +398,7 @@ Partial Module AxisLabelRenderer
 
                 Call LegendLayout.FitLegendLayout(Prob.PlotData.DataWidth, Prob.PlotData.DataHeight, Prob.Legend)
 
-                If Worker.CancellationPending Then Exit Sub
+                If Worker.CancellationPending Then GoTo RestoreLabels
 
                 Call LayoutPlotFrame(Prob, GR2)
 
@@ -428,7 +428,7 @@ Partial Module AxisLabelRenderer
                 Prob.Axis(1).Intercept = Prob.Meta.Intercept(Prob.Meta.YAxisIndex) : Prob.Axis(1).Slope = Prob.Meta.Slope(Prob.Meta.YAxisIndex)
 
 
-                If Worker.CancellationPending Then Exit Sub
+                If Worker.CancellationPending Then GoTo RestoreLabels
 
                 ' The value axes use the distribution-aware routine, and the probability axes use
                 ' the general one.
@@ -445,7 +445,7 @@ Partial Module AxisLabelRenderer
                 For LabelCt = 0 To Prob.NumOrder
                     ' Cancellation is checked once per element, so one element is never left half
                     ' drawn by this check.
-                    If Worker.CancellationPending Then Exit Sub
+                    If Worker.CancellationPending Then GoTo RestoreLabels
                     Order = OrderIndex(Prob.Order(LabelCt))
 
                     Select Case Order
@@ -484,7 +484,7 @@ Partial Module AxisLabelRenderer
                             OutOfRange = False
                             If Prob.Axis(3).TickMajor.Active Then OutOfRange = True
                             If Prob.Axis(3).TickMinor.Active Then OutOfRange = True
-                            AxisHelper.DrawAxisPart(6, Prob.Axis(3), Prob.Meta, GR2)
+                            If OutOfRange Then AxisHelper.DrawAxisPart(6, Prob.Axis(3), Prob.Meta, GR2)
 
 
                         Case 2
@@ -601,6 +601,7 @@ Partial Module AxisLabelRenderer
             End Using
         End Using
 
+RestoreLabels:
         Call PlotRenderer3.RestoreTextLine(Prob.Axis(2).Label)
         Call PlotRenderer3.RestoreTextLine(Prob.Axis(3).Label)
         Call PlotRenderer3.RestoreTextLine(Prob.Axis(0).Label)
