@@ -505,7 +505,7 @@ Partial Module AxisLabelRenderer
         'Locate extreme right group position for text left justified at right side
         'See the note above.
         With d.Axis(1)
-            pp = d.Axis(0).Label.LayType
+            pp = .Label.LayType
             If .Label.Rotation(pp) = 3 Then
                 ' The two outputs are passed in the reverse order from axis 0. iHeight here
                 ' therefore holds the same measured extent that iWidth held above.
@@ -536,7 +536,7 @@ Partial Module AxisLabelRenderer
         ' below pass CrossesAxis directly and use the Y mapping.
         At = FormatPercentLabel(d.Axis(0).CrossesAxis, d.Axis(3).ProbDistribution, d.Axis(3).ProbShape)
         d.Meta.AxisExactLoc(0) = ChartRenderer2.ResolveAxisOffset(At, d.Axis(0).ScaleOpposite, d.Axis(0).LogBaseIdOpposite, d.Meta.AxisLineLoc(0), d.Meta.AxisLineLoc(1), d.Meta.Intercept(d.Meta.XAxisIndex), d.Meta.Slope(d.Meta.XAxisIndex))
-        At = FormatPercentLabel(d.Axis(0).CrossesAxis, d.Axis(3).ProbDistribution, d.Axis(3).ProbShape)
+        At = FormatPercentLabel(d.Axis(1).CrossesAxis, d.Axis(3).ProbDistribution, d.Axis(3).ProbShape)
         d.Meta.AxisExactLoc(1) = ChartRenderer2.ResolveAxisOffset(At, d.Axis(1).ScaleOpposite, d.Axis(1).LogBaseIdOpposite, d.Meta.AxisLineLoc(1), d.Meta.AxisLineLoc(0), d.Meta.Intercept(d.Meta.XAxisIndex), d.Meta.Slope(d.Meta.XAxisIndex))
         ' Each call passes the axis's own line location first and the opposite one second, so the
         ' exact location lies between the two axis lines.
