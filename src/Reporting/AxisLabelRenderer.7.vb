@@ -338,8 +338,9 @@ Partial Friend Module AxisLabelRenderer
 				
 				For GI = 1 To Counter.Id2
 					
-					TempI = SortOrder(GI)
-					K = Data(TempI).Group
+					TempI = BufI(SortOrder(GI))
+					K = System.Math.Abs(Data(TempI).Group)
+					If K = 0 Then K = 1
 					
 					
 					With Counter.Items(K)
