@@ -259,11 +259,11 @@ Partial Module AxisLabelRenderer
             If Axis.Ref.Format.NumFormatCategory = ZENDEZO.Enums._NumFormatCategory.Percentage Then
                 For i = 1 To MajorStruct.NumTicks
                     ' For percentage formats a label of 25 becomes 0.25.
-                    Percent(i) = CDbl(MajorStruct.Lab(i)) / 100.0
+                    If IsNumeric(MajorStruct.Lab(i)) Then Percent(i) = CDbl(MajorStruct.Lab(i)) / 100.0
                 Next i
             Else
                 For i = 1 To MajorStruct.NumTicks
-                    Percent(i) = CDbl(MajorStruct.Lab(i))
+                    If IsNumeric(MajorStruct.Lab(i)) Then Percent(i) = CDbl(MajorStruct.Lab(i))
                 Next i
             End If
             AxisHelper.SetAutoDecimals(MajorStruct.NumTicks, Percent, Axis.Ref.Format)
