@@ -219,6 +219,7 @@ Partial Module AxisScaling2
                 ' Dendrogram axes run from 0 up to the last entry of Dist. DistanceDirection is
                 ' set to 0 above, so only Case 0 runs. Case 1 would mirror the range onto the
                 ' negative side.
+                If ColDendro.NumRows > 0 Then
                 Select Case Plt.Parms.DistanceDirection
                     Case 0
                         AxisLower2 = 0
@@ -227,10 +228,12 @@ Partial Module AxisScaling2
                         AxisUpper2 = 0
                         AxisLower2 = -ColDendro.Dist(ColDendro.NumRows - 1)
                 End Select
+                End If
 
 
                 AxisLower3 = 0.5
                 AxisUpper3 = RowDendro2.NumRows + 0.5
+                If RowDendro2.NumRows > 0 Then
                 Select Case Plt.Parms.DistanceDirection
                     Case 0
                         AxisLower4 = 0
@@ -239,6 +242,7 @@ Partial Module AxisScaling2
                         AxisUpper4 = 0
                         AxisLower4 = -RowDendro2.Dist(RowDendro2.NumRows - 1)
                 End Select
+                End If
 
 
                 ' An empty dendrogram gets unit ranges so that its axes still have a non-zero
@@ -317,7 +321,7 @@ Partial Module AxisScaling2
                 PlotRenderer3.FillTemplateText(Plt.GL.Title, SPL.SPL)
 
 
-                If (BackgroundWorker1.CancellationPending = True) Then Return
+                If (BackgroundWorker1.CancellationPending = True) Then GoTo RestoreLabels
                 ' Label arrays are 1-based: there are N + 1 slots and slot 0 is left empty. Column
                 ' labels come from DendroRows in the order ComputeRowLayout produced.
                 ColDendro.RowLabOut = New String(NumCols) {}
@@ -397,7 +401,7 @@ Partial Module AxisScaling2
                 DrawLegend2(2, Plt, g)
                 LegendLayout.FitLegendLayout(Plt.PlotData.DataWidth, Plt.PlotData.DataHeight, Plt.Legend)
 
-                If BackgroundWorker1.CancellationPending = True Then Return
+                If BackgroundWorker1.CancellationPending = True Then GoTo RestoreLabels
 
                 ' LayoutAxes fixes Meta.AxisLoc, AxisExactLoc, RightEdge and Bottom. All measuring
                 ' must come before it, and every fill and draw below depends on it.
@@ -434,7 +438,7 @@ Partial Module AxisScaling2
                 Plt.Axis(Plt.Parms.VtHet).Intercept = Plt.Meta.Intercept(iY)
                 Plt.Axis(Plt.Parms.VtHet).Slope = Plt.Meta.Slope(iY)
 
-                If BackgroundWorker1.CancellationPending = True Then Return
+                If BackgroundWorker1.CancellationPending = True Then GoTo RestoreLabels
 
                 AxisHelper.DrawAxisPart(-1, Plt.Axis(Plt.Parms.VtDen), Plt.Meta, g)
                 AxisHelper.DrawAxisPart(-1, Plt.Axis(Plt.Parms.VtHet), Plt.Meta, g)
@@ -530,7 +534,7 @@ Partial Module AxisScaling2
                 ' Tags turns each entry into a draw code, and codes with no Case draw nothing.
                 ' Cancellation is checked before each element.
                 For Place As Int32 = 0 To Plt.NumOrder
-                    If BackgroundWorker1.CancellationPending = True Then Return
+                    If BackgroundWorker1.CancellationPending = True Then GoTo RestoreLabels
 
                     Dim Nxxz As Int32 = Tags(Plt.Order(Place))
                     Dim ref As Int32
@@ -938,6 +942,7 @@ Partial Module AxisScaling2
         End Using
 
         'xxxSet the properties of the Axis Labels
+RestoreLabels:
         PlotRenderer3.RestoreTextLine(Plt.Axis(Plt.Parms.HtHet).Label)
         ' These restores mirror the FillTemplateText calls made before drawing. HtHet, HtDen,
         ' VtDen and VtHet cover axis indices 0 to 3 once each. They run only when drawing finishes
