@@ -370,8 +370,9 @@ Module AxisScaling2
 					D.LMax = D.X(D.NumSteps)
 
 				Case 1 'Non-Linear.  Intervals Based on Sorted Data Percent Quantiles
+					D.X(0) = D.Percentile0
 					For I = 1 To D.NumSteps
-						Sum1 = I / (D.NumSteps - 1)
+						Sum1 = I / D.NumSteps
 						D.X(I) = StatisticsCalc.InterpolatedValue(1, Sum1, J2, Total, CumFact)
 					Next I
 					StepSize = (D.Percentile100 - D.Percentile0) / D.NumSteps
