@@ -35,6 +35,7 @@ Module BarChart3DBuilder
             width = 4 * width
         End If
         chartControl.ImageExporter.SaveToFile(boxData.SPL.MetaFileName, New NSize(width, height), New NResolution(dpiX, dpiY), New NPngImageFormat)
+        chartControl.Dispose()
     End Sub
 
     ''' <summary>
@@ -44,10 +45,10 @@ Module BarChart3DBuilder
     ''' </summary>
     Public Sub RedrawChart(ByRef settings As BarChart3DStructure, ByRef boxData As LegendDrawing.BoxPlotInStructure, ByRef chartControl As NChartControl, ByVal ReInitPD As Boolean)
         Dim attempt As Integer = 0
+        chartControl.SuspendLayout()
         Do
             Try
                 attempt += 1
-                chartControl.SuspendLayout()
                 chartControl.Clear()
                 ChartBuilder.SetRenderSurface(boxData.SPL.NumRows, chartControl)
                 chartControl.Controller.Tools.Add(New NSelectorTool)
@@ -154,6 +155,7 @@ Module BarChart3DBuilder
                         negativeSums(.Grp1, 0) += yValue
                     End If
                 End If
+                xValue = .Grp1
                 If xValue > xMax Then xMax = xValue
                 If xValue < xMin Then xMin = xValue
                 If yValue <> -1.7E+308 Then
@@ -470,8 +472,8 @@ Module BarChart3DBuilder
         ReDim positives(groupCount, 0), negatives(groupCount, 0)
         For k = 1 To pointCount
             With points(k)
-                ' Negative and NaN values are left unchanged and do not affect the new range.
-                If .Y >= 0 Then
+                ' NaN (missing) values are left unchanged and do not affect the new range.
+                If Not Double.IsNaN(.Y) Then
                     .Y = (.Y - niceMin) * factor + axisMin
                     If stackStyle <> 2 Then
                         If .Y > yMax Then yMax = .Y
