@@ -225,7 +225,7 @@ Partial Module BarChartRenderer
                         textWidth = .TWidth : textHeight = .THeight
                         titleHeight = .TitleHeight : titleWidth = .TitleWidth
                         symbol.Radius = .SymRadius
-                        symbol.PcntSize = 100 : symbol.BorderWidth = 0
+                        symbol.PcntSize = 100
                         Select Case legend.GLabSymDisplayType
                             Case 0
                                 If legend.GLabUseActualSymSize = 1 Then
@@ -412,8 +412,8 @@ Partial Module BarChartRenderer
         Dim negSums(numGroups, 0) As Double
         For pointIndex As Integer = 1 To numPoints
             With points(pointIndex)
-                ' Points with negative Y are neither rescaled nor counted in the range.
-                If .Y >= 0 Then
+                ' Points with a missing Y are neither rescaled nor counted in the range.
+                If .Y <> -1.7E+308 Then
                     .Y = (.Y - niceMin) * factor + axisMin
                     If barOrDot <> 2 Then
                         If .Y > dataMax Then dataMax = .Y
