@@ -533,7 +533,7 @@ Partial Module BarChartRenderer
                                 TF1 = False
                                 If e.Axis(e.Meta.LoHort).TickMajor.Active Then TF1 = True
                                 If e.Axis(e.Meta.LoHort).TickMinor.Active Then TF1 = True
-                                Call AxisHelper.DrawAxisPart(6, e.Axis(e.Meta.LoHort), e.Meta, Gfx)
+                                If TF1 Then Call AxisHelper.DrawAxisPart(6, e.Axis(e.Meta.LoHort), e.Meta, Gfx)
 
                             Case 7 'Draw full vertical axis for both lo and hi axes
                                 If e.Axis(e.Meta.LoVert).Line.Active = 1 Then Call AxisHelper.DrawAxisPart(7, e.Axis(e.Meta.LoVert), e.Meta, Gfx)
