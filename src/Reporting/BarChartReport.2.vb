@@ -461,7 +461,7 @@ Partial Friend NotInheritable Class BarChartReport
 
         ' BuildChart may set _footerText. Any text there aborts the report before the identifiers
         ' are written.
-        If Len(_footerText) > 0 Then GoTo StopProc2
+        If Len(_footerText) > 0 Then AutoReportModule.RestoreOutputView(True) : GoTo StopProc2
         'Make Left Text Identifiers
         MakeLeftTextIdentifiers()
 
@@ -541,7 +541,7 @@ Partial Friend NotInheritable Class BarChartReport
 
         PlotRangeCharts()
 
-        If Len(_footerText) > 0 Then GoTo StopProc2
+        If Len(_footerText) > 0 Then AutoReportModule.RestoreOutputView(True) : GoTo StopProc2
         MakeLeftTextIdentifiers()
 
         ProcDataHelpers.WriteReportHeader(_panel, _headerType, "")
