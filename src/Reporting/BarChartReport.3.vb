@@ -268,7 +268,7 @@ Partial Friend NotInheritable Class BarChartReport
                     If _groupCount > _parameters.MaxCount Then
                         _parameters.MaxCount = _groupCount
                     End If
-                    If _groupCount > _scatterGroups(CapIndex) Then
+                    If CapIndex > 0 AndAlso _groupCount > _scatterGroups(CapIndex) Then
                         _scatterGroups(CapIndex) = _groupCount
                     End If
                     ' Counts every kept subgroup of the segment; _selectedIndexes at 242 counts
@@ -313,8 +313,10 @@ Partial Friend NotInheritable Class BarChartReport
                             ' SD squared times n - 1 gives back the subgroup's sum of squares, so
                             ' 457 can pool as the square root of total squares over total n - 1.
                             ' The 2, 4, 6 subgroup adds 8 and 2.
-                            _scatterWeights(CapIndex) += _subgroups(_barCount).SD * _subgroups(_barCount).SD * (_groupCount - 1)
-                            _scatterResiduals(CapIndex) += _groupCount - 1
+                            If CapIndex > 0 Then
+                                _scatterWeights(CapIndex) += _subgroups(_barCount).SD * _subgroups(_barCount).SD * (_groupCount - 1)
+                                _scatterResiduals(CapIndex) += _groupCount - 1
+                            End If
                             SpecialFunctions.AdjustLimit(_subgroups(_barCount).SD, _epsilonValue, _deltaValue)
                             If CapIndex > 0 Then
                                 _trendSeries(CapIndex) += _subgroups(_barCount).SD
@@ -435,7 +437,7 @@ Partial Friend NotInheritable Class BarChartReport
                             If _groupCount > _parameters.MaxCount Then
                                 _parameters.MaxCount = _groupCount
                             End If
-                            If _groupCount > _scatterGroups(CapIndex) Then
+                            If CapIndex > 0 AndAlso _groupCount > _scatterGroups(CapIndex) Then
                                 _scatterGroups(CapIndex) = _groupCount
                             End If
                             If CapIndex > 0 Then
@@ -467,8 +469,10 @@ Partial Friend NotInheritable Class BarChartReport
                                 Next
                                 If _subgroups(_barCount).SD > 0.0# Then
                                     _subgroups(_barCount).SD = Math.Sqrt(_subgroups(_barCount).SD / (_groupCount - 1))
-                                    _scatterWeights(CapIndex) += _subgroups(_barCount).SD * _subgroups(_barCount).SD * (_groupCount - 1)
-                                    _scatterResiduals(CapIndex) += _groupCount - 1
+                                    If CapIndex > 0 Then
+                                        _scatterWeights(CapIndex) += _subgroups(_barCount).SD * _subgroups(_barCount).SD * (_groupCount - 1)
+                                        _scatterResiduals(CapIndex) += _groupCount - 1
+                                    End If
                                     SpecialFunctions.AdjustLimit(_subgroups(_barCount).SD, _epsilonValue, _deltaValue)
                                     If CapIndex > 0 Then
                                         _trendSeries(CapIndex) += _subgroups(_barCount).SD
@@ -512,7 +516,7 @@ Partial Friend NotInheritable Class BarChartReport
             ' ratio and the pooled SD are set to 0.
             If _scatterY(CapIndex) > 1.0# Then
                 _psiSeries(CapIndex) = _scatterX(CapIndex) / _scatterY(CapIndex)
-                If _subsetCount = 1 Then
+                If _subsetCount = 1 AndAlso _scatterResiduals(CapIndex) > 0.0# Then
                     ' Pooled standard deviation, written only when _subsetCount is 1, the case in
                     ' which _rightGrid was reallocated above.
                     _rightGrid(CapIndex, 1) = Math.Sqrt(_scatterWeights(CapIndex) / _scatterResiduals(CapIndex))
@@ -581,7 +585,7 @@ Partial Friend NotInheritable Class BarChartReport
                     _matrixB(CapIndex, 1) = _percentValue
                     _weightMatrix(CapIndex, 3) = 0.0#
                     _weightMatrix(CapIndex, 2) = 0.0#
-                    If _xValues(CapIndex) > 0.0# Then
+                    If _xValues(CapIndex) > 1.0# Then
                         _zValues(CapIndex) = _zValues(CapIndex) / _xValues(CapIndex)
                         ' Sample variance of single values from running sums: (sum of squares - n
                         ' * mean squared) / (n - 1). Values 1, 2, 3 give (14 - 12) / 2 = 1.
@@ -618,7 +622,7 @@ Partial Friend NotInheritable Class BarChartReport
             If _subsetCount = 1 Then
                 ' Sigma column 0 is gated by UseFixedMean, while mean column 0 at 558 is gated by
                 ' FixedMeanInt. With staged sigma, a segment past _iterationCount takes entry
-                ' _stepIndex. With a staged mean, a segment past _stepIndex takes entry
+                ' _iterationCount. With a staged mean, a segment past _stepIndex takes entry
                 ' _stepIndex.
                 If UseFixedMean = 0 Then
                     _rightGrid(CapIndex, 0) = 0.0#
@@ -627,7 +631,7 @@ Partial Friend NotInheritable Class BarChartReport
                 ElseIf CapIndex <= _iterationCount Then
                     _rightGrid(CapIndex, 0) = _observationsB(CapIndex)
                 Else
-                    _rightGrid(CapIndex, 0) = _observationsB(_stepIndex)
+                    _rightGrid(CapIndex, 0) = _observationsB(_iterationCount)
                 End If
             End If
             ' Column 0 of the range and SD tables is derived from the fixed sigma with the same
@@ -661,7 +665,9 @@ Partial Friend NotInheritable Class BarChartReport
             ' standard deviation.
             _rightGrid(CapIndex, 2) = _matrixB(CapIndex, 2) / _maxRange
             _rightGrid(CapIndex, 3) = _weightMatrix(CapIndex, 3) / _lowerLimit
-            _rightGrid(CapIndex, 1) = _weightMatrix(CapIndex, 1)
+            If _parameters.MaxCount > 1 Then
+                _rightGrid(CapIndex, 1) = _weightMatrix(CapIndex, 1)
+            End If
             For _pageCount = 1 To 3
                 _leftGrid(CapIndex, _pageCount) = _rightGrid(CapIndex, _pageCount)
                 _meanTable(CapIndex, _pageCount) = _weightMatrix(CapIndex, _pageCount)
