@@ -190,6 +190,11 @@ Partial Friend NotInheritable Class BarChartReport
                     UpdateSegmentRanges(CurRow)
                 End If
             Next
+            If Krow < _parameters.SubgroupSize Then
+                For Krow = Krow + 1 To _parameters.SubgroupSize
+                    _cellGrid(CurRow, Krow) = -1.7E+308 'assume nothing present
+                Next
+            End If
         Else
             ' Krow starts at 0 so the first increment lands in column 1.
             CurRow = 1 : Krow = 0 'CurRow is the row number
