@@ -38,6 +38,7 @@ Partial Friend NotInheritable Class BarChartReport
 			_snapshotF = _parameters.Mean(CapIndex) + (6 * _parameters.Sigma(CapIndex))
 
 			_parameters.capcount(CapIndex) = 0
+			_fontSizeIndex = 0
 
 			For _barCount = 1 To _parameters.obscount
 				' Every 1000 observations, check for cancel and report progress.
@@ -212,7 +213,7 @@ Partial Friend NotInheritable Class BarChartReport
 						_parameters.cpk(CapIndex) = _parameters.cpk2(CapIndex)
 					End If
 
-					If _parameters.capcount(CapIndex) > 1 Then
+					If _parameters.capcount(CapIndex) > 1 AndAlso _parameters.capcount(CapIndex) <> 3 Then
 						_plotHeight = _parameters.capcount(CapIndex) - 1
 						' Approximate Cpk confidence half-width, using n - 1 degrees of freedom
 						' from the observations kept in this segment.
