@@ -67,7 +67,7 @@ Namespace Reporting
             lastGroup = CShort(GroupCount)
             ' This bound is fixed before any shifting. Each empty group has the later groups'
             ' names, cells, counts and means moved down one slot, and GroupCount shrinks.
-            For _innerIndex = 1 To lastGroup
+            For _innerIndex = lastGroup To 1 Step -1
                 If ElementCounts(_innerIndex) = 0 Then
                     For _colIndex = _innerIndex + 1 To GroupCount
                         _gridCount = _colIndex - 1
@@ -79,6 +79,11 @@ Namespace Reporting
                         Next _dotCount
                     Next _colIndex
                     GroupCount = GroupCount - 1
+                    For RowIndex = 1 To NumRows
+                        If PlotRecords(RowIndex).GroupIndex > _innerIndex Then
+                            PlotRecords(RowIndex).GroupIndex = PlotRecords(RowIndex).GroupIndex - 1
+                        End If
+                    Next RowIndex
                 End If
             Next _innerIndex
 
