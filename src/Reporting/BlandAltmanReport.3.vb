@@ -278,11 +278,11 @@ Partial Friend NotInheritable Class BlandAltmanReport
 
             Z = _analysis.D.MSSIa * _analysis.D.MSSIa / (_analysis.D.Count - 1)
 
-            If _analysis.X.Mh <> 0 Then
+            If _analysis.X.Mh <> 0 And _analysis.X.Nobs - _analysis.D.Count > 0 Then
                 Z += ((1 - 1 / _analysis.X.Mh) * _analysis.X.MSSR) ^ 2 / (_analysis.X.Nobs - _analysis.D.Count)
             End If
 
-            If _analysis.Y.Mh <> 0 Then
+            If _analysis.Y.Mh <> 0 And _analysis.Y.Nobs - _analysis.D.Count > 0 Then
                 Z += ((1 - 1 / _analysis.Y.Mh) * _analysis.Y.MSSR) ^ 2 / (_analysis.Y.Nobs - _analysis.D.Count)
             End If
             ' Each variance component is squared and divided by its degrees of freedom. The sum is
