@@ -470,7 +470,7 @@ Partial Friend NotInheritable Class BlandAltmanReport
         TempY2 = _analysis.D.MSSI / _analysis.D.Lambda
         ' Variance of Sigma2_d combines the within and between mean-square terms, divided by N − n
         ' and n − 1 respectively.
-        _analysis.D.Var_Sigma2_d = 2.0# * (TempY * TempY / (_analysis.D.Nobs - _analysis.NumSubjects) + TempY2 * TempY2 / (_analysis.NumSubjects - 1.0#))
+        _analysis.D.Var_Sigma2_d = 2.0# * (If(_analysis.D.Nobs > _analysis.NumSubjects, TempY * TempY / (_analysis.D.Nobs - _analysis.NumSubjects), 0.0#) + TempY2 * TempY2 / (_analysis.NumSubjects - 1.0#))
 
         ' Variance of a variance is turned into the variance of its square root as Var(σ²) /
         ' (4σ²).
@@ -513,7 +513,7 @@ Partial Friend NotInheritable Class BlandAltmanReport
         TempY = (1.0 - _analysis.D.Lambdaa) * _analysis.D.MSSR
         TempY2 = _analysis.D.MSSIa
 
-        _analysis.D.Var_Sigma2_da = 2.0 * (TempY * TempY / (_analysis.D.Nobs - _analysis.NumSubjects) + TempY2 * TempY2 / (_analysis.NumSubjects - 1.0))
+        _analysis.D.Var_Sigma2_da = 2.0 * (If(_analysis.D.Nobs > _analysis.NumSubjects, TempY * TempY / (_analysis.D.Nobs - _analysis.NumSubjects), 0.0#) + TempY2 * TempY2 / (_analysis.NumSubjects - 1.0))
 
         _analysis.D.Var_Sigma_da = _analysis.D.Var_Sigma2_da / (4.0# * _analysis.D.Sigma2_da)
 
@@ -685,7 +685,7 @@ Partial Friend NotInheritable Class BlandAltmanReport
 
 
         'Bounds for Variance components
-        _analysis.X.Sigma2_da = _analysis.X.Sigma2_dwa + _analysis.X.Sigma2_dIa
+        _analysis.X.Sigma2_d = _analysis.X.Sigma2_dw + _analysis.X.Sigma2_dI
         ComputeInterval(_analysis.CIAlpha, _analysis.NumSubjects, _analysis.X.GrandMean, _analysis.X.Sigma2_d, _analysis.X.Sigma_d, _analysis.X.BC.LCL, _analysis.X.BC.UCL)
         _analysis.X.Sigma2_dwa = _analysis.X.MSSR
         _analysis.X.Sigma2_dIa = _analysis.X.MSSIa - _analysis.X.Lambdaa * _analysis.X.Sigma2_dwa
@@ -702,7 +702,7 @@ Partial Friend NotInheritable Class BlandAltmanReport
         Else
             _analysis.Y.Sigma2_dI = default_Renamed
         End If
-        _analysis.Y.Sigma2_da = _analysis.Y.Sigma2_dwa + _analysis.Y.Sigma2_dIa
+        _analysis.Y.Sigma2_d = _analysis.Y.Sigma2_dw + _analysis.Y.Sigma2_dI
         ComputeInterval(_analysis.CIAlpha, _analysis.NumSubjects, _analysis.Y.GrandMean, _analysis.Y.Sigma2_d, _analysis.Y.Sigma_d, _analysis.Y.BC.LCL, _analysis.Y.BC.UCL)
 
         _analysis.Y.Sigma2_dwa = _analysis.Y.MSSR
