@@ -181,9 +181,8 @@ Partial Friend NotInheritable Class BlandAltmanReport
                         .W = 1.0 : .F = 1.0
                         .X = (MaxS + MaxT) / 2
                         .Y = MaxS - MaxT
-                        ' Group holds SubjectNo, but GroupName is filled by position N1. Names
-                        ' line up only when SubjectNo equals the subject's position.
-                        .Group = _subjects(N1).SubjectNo
+                        ' Group holds the subject's position N1, which matches GroupName(N1) above.
+                        .Group = N1
                     End With
 
                     'lower limit plot
@@ -192,7 +191,7 @@ Partial Friend NotInheritable Class BlandAltmanReport
                         .W = 1.0 : .F = 1.0
                         .X = (MaxS + MinT) / 2
                         .Y = MaxS - MinT
-                        .Group = _subjects(N1).SubjectNo
+                        .Group = N1
                     End With
 
                     'bottom limit plot
@@ -201,7 +200,7 @@ Partial Friend NotInheritable Class BlandAltmanReport
                         .W = 1.0 : .F = 1.0
                         .X = (MinS + MinT) / 2
                         .Y = MinS - MinT
-                        .Group = _subjects(N1).SubjectNo
+                        .Group = N1
                     End With
 
                     'top limit plot minus 'lower limit plot
@@ -210,7 +209,7 @@ Partial Friend NotInheritable Class BlandAltmanReport
                         .W = 1.0 : .F = 1.0
                         .X = (MinS + MaxT) / 2
                         .Y = MinS - MaxT
-                        .Group = _subjects(N1).SubjectNo
+                        .Group = N1
                     End With
 
                     NumPlots = NumPlots + 1 : With SPData(NumPlots)
@@ -220,7 +219,7 @@ Partial Friend NotInheritable Class BlandAltmanReport
                         ' and Y.Mean 8 give X 9 and Y 2.
                         .X = (_subjects(N1).X.Mean + _subjects(N1).Y.Mean) / 2
                         .Y = _subjects(N1).X.Mean - _subjects(N1).Y.Mean
-                        .Group = _subjects(N1).SubjectNo
+                        .Group = N1
                     End With
 
 
