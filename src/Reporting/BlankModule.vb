@@ -284,6 +284,7 @@ Partial Module LegendStructures
         NewObj.OutDateFormatString = Me.OutDateFormatString
 
         NewObj.VarNo = Me.VarNo
+        NewObj.VariableInfo = Me.VariableInfo
         NewObj.VarDataType = Me.VarDataType
         NewObj.VarValueLabel = Me.VarValueLabel
         NewObj.VarFormat = Me.VarFormat
