@@ -7,7 +7,7 @@ Module BoxCoxFunctions
         Dim Title As String = ""
 
         If (Offset <> 0) Then
-            PowerTitle = "((" & Response & " + " & ListSamples.FormatNumberValue(Offset, OffsetFormat) & ")"
+            PowerTitle = "(" & Response & " + " & ListSamples.FormatNumberValue(Offset, OffsetFormat) & ")"
         Else
             PowerTitle = Response
         End If
