@@ -297,6 +297,7 @@ Namespace Reporting
                                 _cellValues(12) = StringTable.ReadString(202328)
                             End If
                         Else
+                            _cellValues(11) = ""
                             _cellValues(12) = ""
                         End If
                         AutoReportModule.AppendValues(_cellValues(1), 0, _cellValues(5), 0, _cellValues(8), 0, "", 0, _cellValues(11), 0, _cellValues(12), 0, _heVarianceType, "", 0)
@@ -318,6 +319,7 @@ Namespace Reporting
                                 _cellValues(12) = StringTable.ReadString(202328)
                             End If
                         Else
+                            _cellValues(11) = ""
                             _cellValues(12) = ""
                         End If
                         AutoReportModule.AppendValues(_cellValues(1), 0, _cellValues(6), 0, _cellValues(9), 0, "", 0, _cellValues(11), 0, _cellValues(12), 0, _heVarianceType, "", 0)
