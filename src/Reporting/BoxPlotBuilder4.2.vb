@@ -8,7 +8,7 @@ Partial Friend NotInheritable Class BoxPlotBuilder4
     ''' <summary>
     ''' Builds the comparison report: reads the panel options, groups the data, draws and saves one
     ''' box plot per pair of groups with page breaks between them, then adds the section list and
-    ''' procedure settings. Every exit resets the cursor, but only the normal and error paths reach
+    ''' procedure settings. Every exit resets the cursor, but the failure path does not reach
     ''' CleanUp.
     ''' </summary>
     Friend Sub LoadPanelData(ByRef numSavedAnalyses As Integer, ByRef TVar() As Reporting2.PanelObjType, ByRef thisPanel As ZENDEZO.PanelFrm)
@@ -164,11 +164,11 @@ Partial Friend NotInheritable Class BoxPlotBuilder4
 
         ' With no break variables, the samples themselves are compared pairwise.
         If BreakParams.NumVars = 0 Then
-            ' Fewer than two samples give no pair. This Return leaves without the section list,
-            ' the settings report or RestoreOutputView.
+            ' Fewer than two samples give no pair. This jump to CleanUp leaves without the section
+            ' list or the settings report.
             If SampleCount < 2 Then
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
-                Return
+                GoTo CleanUp
             End If
             ' Each unordered pair is visited once (i < j), so 4 samples give 6 plots.
             For CurrentFactorIndex = 1 To SampleCount
