@@ -152,7 +152,7 @@ Partial Friend NotInheritable Class BoxPlotReport
                 MultiGroupAnalysis.ClassifyBound(TTestResult.Unequal.TValue, TTestResult.Unequal.TprobUpper, ObjectSlot13, ObjectSlot17, Alpha, Counter12)
                 CellValues = New Object(12) {}
                 CellValues(1) = ListSamples.FormatNumberValue(TTestResult.Unequal.Diff, NumberFormat)
-                CellValues(2) = ListSamples.FormatNumberValue(TTestResult.Unequal.SE, NumberFormat)
+                CellValues(2) = ListSamples.FormatNumberValue(TTestResult.Unequal.SE, DeviationFormat)
                 CellValues(3) = ListSamples.FormatNumberValue(TTestResult.Unequal.df, StringTable.ReadString(560258))
                 CellValues(5) = ListSamples.FormatNumberValue(ObjectSlot12, AlphaFormat)
                 CellValues(6) = ListSamples.FormatNumberValue(ObjectSlot13, AlphaFormat)
