@@ -200,7 +200,7 @@ Namespace Reporting
 								End If
 							Case 6
 								If _startIndex <> 0 Then
-									If SpecialFunctions.ToDouble2(_pendingState) <= _items(itemNo).Items(1) Then
+									If _pendingState <= _items(itemNo).Items(1) Then
 										_bufferLength = 1
 										_flushInterval = 1
 									End If
