@@ -104,7 +104,7 @@ Partial Friend NotInheritable Class CellLayoutBuilder
                     End If
                 Else
                     '  CHECK TYPE FOR special type: missing value code
-                    If InStr(StringTable.ReadString(1392172) & GlobalSettings.PrinterName & StringTable.ReadString(1420642), Left(Trim(_argument), 1), CompareMethod.Binary) > 0 Then
+                    If Len(Trim(_argument)) > 0 AndAlso InStr(StringTable.ReadString(1392172) & GlobalSettings.PrinterName & StringTable.ReadString(1420642), Left(Trim(_argument), 1), CompareMethod.Binary) > 0 Then
                         _items(_currentIndex).Data = SpecialFunctions.ToDouble2(_argument)
                         _items(_currentIndex).Start = 0
                     Else
@@ -221,7 +221,7 @@ Partial Friend NotInheritable Class CellLayoutBuilder
             _items(_currentIndex).Indexes(_retryCount) = 1
 
             'CHECK TYPE FOR MV CODE
-        ElseIf InStr(StringTable.ReadString(1392172) & GlobalSettings.PrinterName & StringTable.ReadString(1420642), Left(Trim(_segmentText), 1), CompareMethod.Binary) > 0 Then
+        ElseIf Len(Trim(_segmentText)) > 0 AndAlso InStr(StringTable.ReadString(1392172) & GlobalSettings.PrinterName & StringTable.ReadString(1420642), Left(Trim(_segmentText), 1), CompareMethod.Binary) > 0 Then
             _items(_currentIndex).Indexes(_retryCount) = 0
             _items(_currentIndex).Items(_retryCount) = SpecialFunctions.ToDouble2(_segmentText)
         Else
