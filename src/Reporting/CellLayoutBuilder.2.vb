@@ -214,6 +214,8 @@ Partial Friend NotInheritable Class CellLayoutBuilder
                     Call MatchKeyword()
                     If Len(_errorMessage) > 0 Then GoTo AbnormalExit
 
+                    AppHost.ActiveDataFactory.GetActiveForm().GetGrid().ResumeLayout()
+                    Call ProcDataHelpers.SetStatusMessage("", False, True)
                     Exit Sub
                 End If
 
