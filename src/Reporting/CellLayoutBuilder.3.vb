@@ -230,6 +230,7 @@ Namespace Reporting
                 _hueShift = Len(_inputLine)
                 _indentLevel = 0
                 _accountName = ""
+                _bodyText = ""
 
                 ' The scan starts at the token itself and counts delimiter depth. It stops at the
                 ' closing delimiter that brings the depth back to zero, so for depths 1, 2, 1, 0
@@ -252,6 +253,11 @@ Namespace Reporting
                         End If
                     End If
                 Next _index
+
+                If _bodyText = "" Then
+                    _errorMessage = StringTable.ReadString(1421589)
+                    Exit Sub
+                End If
 
                 _bodyText = StringTable.ReadString(37525) & _bodyText & StringTable.ReadString(37224)
                 _inputLine = ListSamples.ReplaceAll(_inputLine, _accountName, _bodyText)
@@ -321,6 +327,7 @@ Namespace Reporting
                     End If
 
                     If _sampleRate > 0 Then
+                        _wordCount = 0
                         For _index = _headerHeight + 1 To _hueShift
                             _localeCode = Mid(_inputLine, _index, 1)
                             If InStr(_subjectLine, _localeCode) > 0 Then
