@@ -37,7 +37,7 @@ Namespace Reporting
                 ' Scans from just after the marker at depth 1 until the matching ReadString(37224)
                 ' brings depth to 0; PrimaryText is counted only at depth 1, so separators in
                 ' nested calls are not.
-                Do While _indentLevel > 0
+                Do While _indentLevel > 0 And _maxRetries <= Len(_inputLine)
                     _mimeType = Mid(_inputLine, _maxRetries, 1)
                     If _mimeType = StringTable.ReadString(37525) Then
                         _indentLevel = _indentLevel + 1
