@@ -233,7 +233,8 @@ Partial Friend NotInheritable Class CellLayoutBuilder
             _groupPosition = _groupPosition + 1
             If _groupPosition = 1 Then
                 _frameIndex = _frameIndex + 1
-            ElseIf _groupPosition = _primaryGroupSize Then
+            End If
+            If _groupPosition = _primaryGroupSize Then
                 _groupPosition = 0
             End If
             ProcDataHelpers.LoadRowValuesOrBlank(_loopIndex, 1, _columnVariables, _sourceValues, _lastIndex)
