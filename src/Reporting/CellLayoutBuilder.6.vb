@@ -49,6 +49,7 @@ Partial Friend NotInheritable Class CellLayoutBuilder
 
     Private Sub MatchKeyword()
         _cursorIndex = 0 'start out assuming an error
+        _layerIndex = 0
         'first, see if the command exists
 
         For _index = 1 To GlobalSettings.ColumnCount ' loop thru commads
@@ -253,9 +254,11 @@ Partial Friend NotInheritable Class CellLayoutBuilder
         Next
 
         For _loopIndex = _stepCount + 1 To _itemIndex
-            ' If either operand is missing, the row is skipped and nothing is written to it here.
+            ' If either operand is missing, the row is marked missing.
             If _inputs(_loopIndex) <> -1.7E+308 And _inputs(_loopIndex - _stepCount) <> -1.7E+308 Then
                 _derivatives(_loopIndex) = _inputs(_loopIndex) - _inputs(_loopIndex - _stepCount)
+            Else
+                _derivatives(_loopIndex) = -1.7E+308
             End If
         Next
     End Sub
@@ -279,6 +282,8 @@ Partial Friend NotInheritable Class CellLayoutBuilder
             ' 9 - 8 + 1 = 2.
             If _inputs(_loopIndex) <> -1.7E+308 And _inputs(_loopIndex - 1) <> -1.7E+308 And _inputs(_loopIndex - 2) <> -1.7E+308 Then
                 _derivatives(_loopIndex) = _inputs(_loopIndex) - 2 * _inputs(_loopIndex - 1) + _inputs(_loopIndex - 2)
+            Else
+                _derivatives(_loopIndex) = -1.7E+308
             End If
         Next
 
