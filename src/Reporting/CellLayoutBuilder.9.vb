@@ -56,7 +56,7 @@ Partial Friend NotInheritable Class CellLayoutBuilder
 				Do While _inputs(_scanIndex) = - 1.7e+308 And _scanIndex < _lastIndex2
 					_scanIndex = _scanIndex + 1
 				Loop
-				If _scanIndex = _lastIndex2 Then
+				If _inputs(_scanIndex) = - 1.7e+308 Then
 					_errorMessage = GlobalSettings.UpdateMessages(503)
 					Return
 				End If
@@ -168,7 +168,7 @@ Partial Friend NotInheritable Class CellLayoutBuilder
 				_derivatives(3) = _cubicCoefficient
 			End If
 		End If
-		For _index = 3 To _lastIndex2 - 2
+		For _index = 3 To _lastIndex2 - 3
 			If _cellValues(_index) = _cellValues(_index + 1) Then
 				If Not ((_cellValues(_index - 1) <= _cellValues(_index) And _cellValues(_index + 1) <= _cellValues(_index + 2)) OrElse (_cellValues(_index - 1) >= _cellValues(_index) And _cellValues(_index + 1) >= _cellValues(_index + 2))) Then
 					_leftValue = CType(_cellValues(_index),double)
