@@ -238,7 +238,7 @@ Namespace Reporting
                             Else
 
                                 Coefficients(Order) = -1.7E+308
-                                Residuals(Order) = -1.7E+308
+                                If CensorRegion.IntervalVar > 0 Then Residuals(Order) = -1.7E+308
 
                             End If
 
