@@ -156,7 +156,9 @@ Partial Friend NotInheritable Class CensorSummaryReport
 
     ChartHelpers.PollForCancel()
 
-    If (RowCount > 0) Then
+    ' The fitted line alone takes SelectedIndex rows, so a larger count means at least one
+    ' observation was plotted and the range above is real.
+    If (RowCount > SelectedIndex) Then
       ' Skipped observations leave unused slots at the end, so the real count is passed to the
       ' dialog.
       SP.NumRows = RowCount
