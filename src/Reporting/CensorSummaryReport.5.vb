@@ -40,7 +40,7 @@ Partial Friend NotInheritable Class CensorSummaryReport
 
         If DefaultIndex = 1 And Version = 1 Then
             If CensorRegion.StressA = 0 Then
-                Select Case SpIn.Labels.Distribution      'X labels
+                Select Case CensorRegion.distribution      'X labels
                     Case 1
                         SpIn.Labels.XVar = StringTable.ReadString(937597) & Aliases(DefaultIndex + 1) & StringTable.ReadString(37224)
                     Case 2, 4, 6, 8
