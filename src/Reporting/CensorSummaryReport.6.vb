@@ -80,7 +80,7 @@ Partial Friend NotInheritable Class CensorSummaryReport
         Intensity = (CensorRegion.MaxStress - CensorRegion.MinStress) / (SelectedIndex - 1)
         Layer = 0
 
-        For SeriesIndex = 1 To CensorRegion.NumPercentiles
+        For SeriesIndex = 1 To PT.NumGroups
 
             ' The start is one step below MinStress so that the first increment lands on MinStress
             ' and the last on MaxStress. For example, Min 10, Max 50 and 5 steps give a width of
@@ -296,9 +296,9 @@ Partial Friend NotInheritable Class CensorSummaryReport
 
                 ' The residual is the transformed response minus X*B, and it is then divided by S.
                 ' For example, a gap of 0.6 with S = 0.3 gives 2.
-                Extras(5) = BarGap
+                If Extras(4) IsNot Nothing Then Extras(5) = BarGap
                 ' When S is zero or negative, the standardized and hazard columns stay empty.
-                If CensorRegion.S > 0 Then
+                If CensorRegion.S > 0 AndAlso Extras(4) IsNot Nothing Then
                     BarWidth = BarGap / CensorRegion.S
                     Extras(6) = BarWidth
 
