@@ -72,7 +72,7 @@ Partial Module ChartBuilder
                                 scale.LabelValueFormatter = New Nevron.Dom.NDateTimeValueFormatter()
                             End If
                         Case Else
-                            scale.LabelValueFormatter = New Nevron.Dom.NNumericValueFormatter(axisParms.Ref.Format.OutDateFormatString)
+                            scale.LabelValueFormatter = New Nevron.Dom.NDateTimeValueFormatter(axisParms.Ref.Format.OutDateFormatString)
                     End Select
                 Else
                     scale.LabelValueFormatter = New Nevron.Dom.NDateTimeValueFormatter()
@@ -138,7 +138,7 @@ Partial Module ChartBuilder
                                         scale.LabelValueFormatter = New Nevron.Dom.NDateTimeValueFormatter()
                                     End If
                                 Case Else
-                                    scale.LabelValueFormatter = New Nevron.Dom.NNumericValueFormatter(axisParms.Ref.Format.OutDateFormatString)
+                                    scale.LabelValueFormatter = New Nevron.Dom.NDateTimeValueFormatter(axisParms.Ref.Format.OutDateFormatString)
                             End Select
                         Else
                             scale.LabelValueFormatter = New Nevron.Dom.NDateTimeValueFormatter()
