@@ -360,7 +360,7 @@ Public Sub ApplyLegendPlacement(ByVal NumSeries As Integer, ByVal q As LegendTyp
             ' uses 5 columns or 10 rows.
             If q.NumColumns <> 0 Then
                 Legend.Data.ColCount = q.NumColumns
-                Legend.Data.RowCount = NumSeries / q.NumColumns
+                Legend.Data.RowCount = SpecialFunctions.Ceiling(NumSeries / q.NumColumns)
             Else
                 If Legend.Data.ExpandMode = LegendExpandMode.ColsFixed Then
                     Legend.Data.ColCount = 5
