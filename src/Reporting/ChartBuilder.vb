@@ -101,6 +101,7 @@ Partial Module ChartBuilder
       'Set the values
       Dim strokeStyle As NStrokeStyle = Nothing
       CreateStrokeStyle(lineGroups.Group(lineGroups.Grp), strokeStyle)
+      fillColor = Color.FromArgb(PlotFormFactory.PercentToAlpha(lineGroups.Group(lineGroups.Grp).Transparency), lineGroups.Group(lineGroups.Grp).Fill.SolidColor)
       Dim fillStyle As NColorFillStyle = New NColorFillStyle(fillColor)
       Dim rulerWidth As NLength
       rulerWidth = ToLength(If(lineGroups.Active <> 0, lineGroups.Group(lineGroups.Grp).Style.Width, 1.0F))
