@@ -320,7 +320,7 @@ Partial Friend NotInheritable Class ChartBuilder2
                     '     GET THE MAXIMUM COUNT FOR EACH SEGMENT. 
                     '-------------------------------------------------------------------
                     '
-                    If _columnCount > _outlierIndices(CurrentIndex) Then _outlierIndices(CurrentIndex) = _columnCount
+                    If CurrentIndex > 0 AndAlso _columnCount > _outlierIndices(CurrentIndex) Then _outlierIndices(CurrentIndex) = _columnCount
                     '
                     If CurrentIndex > 0 Then _columnSelection(CurrentIndex) = _columnSelection(CurrentIndex) + 1
                     '
@@ -359,8 +359,8 @@ Partial Friend NotInheritable Class ChartBuilder2
                             XbarTypeArray(_index).SD = Math.Sqrt(XbarTypeArray(_index).SD / CDbl(_columnCount - 1))
                             ' SD squared times (n - 1) is the subgroup's sum of squares again.
                             ' Together with 325 this feeds the pooled SD at 581.
-                            _zValues(CurrentIndex) = _zValues(CurrentIndex) + XbarTypeArray(_index).SD * XbarTypeArray(_index).SD * CDbl(_columnCount - 1)
-                            _predictedValues(CurrentIndex) = _predictedValues(CurrentIndex) + CDbl(_columnCount - 1)
+                            If CurrentIndex > 0 Then _zValues(CurrentIndex) = _zValues(CurrentIndex) + XbarTypeArray(_index).SD * XbarTypeArray(_index).SD * CDbl(_columnCount - 1)
+                            If CurrentIndex > 0 Then _predictedValues(CurrentIndex) = _predictedValues(CurrentIndex) + CDbl(_columnCount - 1)
                             '
                             Call SpecialFunctions.AdjustLimit(XbarTypeArray(_index).SD, _logLikelihood, _gradientValue)
                             '
@@ -518,7 +518,7 @@ Partial Friend NotInheritable Class ChartBuilder2
                                 If _columnCount < _parameters.mincount(CurrentIndex) Then _parameters.mincount(CurrentIndex) = _columnCount
                             End If
                             If _columnCount > _parameters.MaxCount Then _parameters.MaxCount = _columnCount
-                            If _columnCount > _outlierIndices(CurrentIndex) Then _outlierIndices(CurrentIndex) = _columnCount
+                            If CurrentIndex > 0 AndAlso _columnCount > _outlierIndices(CurrentIndex) Then _outlierIndices(CurrentIndex) = _columnCount
                             If CurrentIndex > 0 Then _columnSelection(CurrentIndex) = _columnSelection(CurrentIndex) + 1
                             If _columnCount > 1 Then
                                 If CurrentIndex > 0 Then _rowSelection(CurrentIndex) = _rowSelection(CurrentIndex) + 1
@@ -544,8 +544,8 @@ Partial Friend NotInheritable Class ChartBuilder2
                                 Next _panelIndex
                                 If XbarTypeArray(_index).SD > 0 Then
                                     XbarTypeArray(_index).SD = Math.Sqrt(XbarTypeArray(_index).SD / CDbl(_columnCount - 1))
-                                    _zValues(CurrentIndex) = _zValues(CurrentIndex) + XbarTypeArray(_index).SD * XbarTypeArray(_index).SD * CDbl(_columnCount - 1)
-                                    _predictedValues(CurrentIndex) = _predictedValues(CurrentIndex) + CDbl(_columnCount - 1)
+                                    If CurrentIndex > 0 Then _zValues(CurrentIndex) = _zValues(CurrentIndex) + XbarTypeArray(_index).SD * XbarTypeArray(_index).SD * CDbl(_columnCount - 1)
+                                    If CurrentIndex > 0 Then _predictedValues(CurrentIndex) = _predictedValues(CurrentIndex) + CDbl(_columnCount - 1)
 
                                     Call SpecialFunctions.AdjustLimit(XbarTypeArray(_index).SD, _logLikelihood, _gradientValue)
 
@@ -635,7 +635,7 @@ Partial Friend NotInheritable Class ChartBuilder2
                 ' It needs more than one degree of freedom in total, otherwise it is 0.
                 _standardizedResiduals(CurrentIndex) = _xValues(CurrentIndex) / _yValues(CurrentIndex)
                 '
-                If _reportMode = 1 Then
+                If _reportMode = 1 AndAlso _predictedValues(CurrentIndex) > 0.0# Then
                     '
                     _inverseMatrix(CurrentIndex, 1) = Math.Sqrt(_zValues(CurrentIndex) / _predictedValues(CurrentIndex))
                 End If
@@ -717,7 +717,7 @@ Partial Friend NotInheritable Class ChartBuilder2
                     _correlationMatrix(CurrentIndex, 1) = _cutoffValue
                     _projectionMatrix(CurrentIndex, 3) = 0.0#
                     _projectionMatrix(CurrentIndex, 2) = 0.0#
-                    If _meanVector(CurrentIndex) > 0.0# Then
+                    If _meanVector(CurrentIndex) > 1.0# Then
                         _weightVector(CurrentIndex) = _weightVector(CurrentIndex) / _meanVector(CurrentIndex)
                         ' Sample variance of the individual values from their sums: (sum of
                         ' squares - n * mean^2) / (n - 1). Values 1, 2, 3 give (14 - 12) / 2 = 1.
@@ -760,7 +760,7 @@ Partial Friend NotInheritable Class ChartBuilder2
 
                 ' Column 0 sigma is 0 when _maxIterations is 0 and the single FixedSigma when
                 ' StageType is 0. Otherwise it is a per-segment _errorValues entry, and segments
-                ' past _endRow reuse the entry at _startRow.
+                ' past _endRow reuse the entry at _endRow.
                 If _maxIterations = 0 Then
                     _inverseMatrix(CurrentIndex, 0) = 0.0#
                 ElseIf _parameters.StageType = 0 Then
@@ -768,7 +768,7 @@ Partial Friend NotInheritable Class ChartBuilder2
                 ElseIf CurrentIndex <= _endRow Then
                     _inverseMatrix(CurrentIndex, 0) = _errorValues(CurrentIndex)
                 Else
-                    _inverseMatrix(CurrentIndex, 0) = _errorValues(_startRow)
+                    _inverseMatrix(CurrentIndex, 0) = _errorValues(_endRow)
                 End If
 
             End If
@@ -811,7 +811,7 @@ Partial Friend NotInheritable Class ChartBuilder2
             ' sigma 2.
             _inverseMatrix(CurrentIndex, 2) = _correlationMatrix(CurrentIndex, 2) / SubgroupMean
             _inverseMatrix(CurrentIndex, 3) = _projectionMatrix(CurrentIndex, 3) / RangeLowBound
-            _inverseMatrix(CurrentIndex, 1) = _projectionMatrix(CurrentIndex, 1)
+            If _parameters.MaxCount > 1 Then _inverseMatrix(CurrentIndex, 1) = _projectionMatrix(CurrentIndex, 1)
             For _panelIndex = 1 To 3
                 ScaleFactors(CurrentIndex, _panelIndex) = _inverseMatrix(CurrentIndex, _panelIndex)
                 CenterFactorsAlt(CurrentIndex, _panelIndex) = _projectionMatrix(CurrentIndex, _panelIndex)
