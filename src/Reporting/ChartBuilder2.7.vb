@@ -200,17 +200,17 @@ Namespace Reporting
                         Dim lim As Double
                         Dim lowerZone As Double
                         If _parameters.PrimaryMult > 0 Then
-                            lim = (XbarTypeArray(_index).Rprilimits.Upper - _parameters.rcenter(XbarTypeArray(_index).Segment)) / _parameters.PrimaryMult
+                            lim = (XbarTypeArray(_index).Rprilimits.Upper - _parameters.rcenter(Abs(XbarTypeArray(_index).Segment))) / _parameters.PrimaryMult
                         Else
                             lim = 0
                         End If
-                        p = SpecialFunctions.Add(_parameters.rcenter(XbarTypeArray(_index).Segment) + lim * mult, 0)
-                        lowerZone = SpecialFunctions.Add(_parameters.rcenter(XbarTypeArray(_index).Segment) + lim * (-mult), 0)
+                        p = SpecialFunctions.Add(_parameters.rcenter(Abs(XbarTypeArray(_index).Segment)) + lim * mult, 0)
+                        lowerZone = SpecialFunctions.Add(_parameters.rcenter(Abs(XbarTypeArray(_index).Segment)) + lim * (-mult), 0)
                         ChartPresets.AddDataPoint(_index, lowerZone, p, x(lineIndex).Groups(1))
                         lineIndex += 1
 
                     Next mult
-                    ChartPresets.AddDataPoint(_index, _parameters.rcenter(XbarTypeArray(_index).Segment), x(2).Groups(1))
+                    ChartPresets.AddDataPoint(_index, _parameters.rcenter(Abs(XbarTypeArray(_index).Segment)), x(2).Groups(1))
                 Next
 
                 Select Case _parameters.CalcRows.Method
@@ -236,8 +236,8 @@ Namespace Reporting
                 Dim o(2) As Double
                 ' The trend line starts at JustOnePlot rather than 1, so it begins at the first
                 ' subgroup actually plotted and uses that subgroup's segment.
-                o(1) = _parameters.arbar(XbarTypeArray(JustOnePlot).Segment) + _parameters.brbar(XbarTypeArray(JustOnePlot).Segment) * _firstRow
-                o(2) = _parameters.arbar(XbarTypeArray(_parameters.obscount).Segment) + _parameters.brbar(XbarTypeArray(_parameters.obscount).Segment) * _groupCount
+                o(1) = _parameters.arbar(Abs(XbarTypeArray(JustOnePlot).Segment)) + _parameters.brbar(Abs(XbarTypeArray(JustOnePlot).Segment)) * _firstRow
+                o(2) = _parameters.arbar(Abs(XbarTypeArray(_parameters.obscount).Segment)) + _parameters.brbar(Abs(XbarTypeArray(_parameters.obscount).Segment)) * _groupCount
 
                 ChartPresets.AddDataPoint(JustOnePlot, o(1), x(3).Groups(1))
                 ChartPresets.AddDataPoint(_parameters.obscount, o(2), x(3).Groups(1))
