@@ -167,7 +167,7 @@ Partial Friend NotInheritable Class ChartBuilder2
                             Exit For
                         End If
                     Next _panelIndex
-                    If XbarTypeArray(_index).Rruns <> 0 Then
+                    If (_parameters.ChartType = 1 AndAlso XbarTypeArray(_index).Xruns <> 0) OrElse (_parameters.ChartType <> 1 AndAlso XbarTypeArray(_index).Rruns <> 0) Then
                         _parameters.NumExceptions = _parameters.NumExceptions + 1
                     End If
                 End If
