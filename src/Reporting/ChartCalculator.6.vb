@@ -35,9 +35,9 @@ Partial Friend NotInheritable Class ChartCalculator
                 Data(1) = _labelGrid(Brightness, 0)
 
                 If Len(_labelGrid(Brightness, 0)) = 1 And Brightness < AxisSetup.EndIndex Then
-                    Data(1) = Data(1) & StringTable.ReadString(437982) & Names(Val(Data(1)) - 64)
+                    Data(1) = Data(1) & StringTable.ReadString(437982) & Names(Asc(CStr(Data(1))) - 64)
                 ElseIf InStr(_labelGrid(Brightness, 0), StringTable.ReadString(37525)) = 2 And Brightness < AxisSetup.EndIndex Then
-                    Data(1) = Data(1) & StringTable.ReadString(437982) & Names(Val(Data(1)) - 64)
+                    Data(1) = Data(1) & StringTable.ReadString(437982) & Names(Asc(CStr(Data(1))) - 64)
                 End If
                 Data(2) = _labelLengths(Brightness)
                 Data(4) = LabelNames(Brightness)
