@@ -524,8 +524,7 @@ Namespace Reporting
             _chartParams.ChartRows.N = SpecialFunctions.ToDouble2(_panelObjects(164).V(0))
 
             ' This mirrors the pass-1 selection but reads the pass-2 cells: 221 to 224 and 246 to
-            ' 250. The stage variable is read from cell 227 in both passes. RowKeepMethod is not
-            ' set for methods 4 and 5 here.
+            ' 250. The stage variable is read from cell 227 in both passes.
             If _chartParams.StageType = 0 Then      'using stages
 
                 If _chartParams.CalcRows.Method = 4 Then     'set 1 subgroup
@@ -562,8 +561,10 @@ Namespace Reporting
                     Select Case _chartParams.CalcRows.Method
                         Case 0, 1, 2, 3
                         Case 4  'single
+                            _chartParams.CalcRows.RowKeepMethod = 1
                             _outputFileName = StringTable.ReadString(946769) & _interactionFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, _interactionFactors(1))
                         Case 5   'remove single
+                            _chartParams.CalcRows.RowKeepMethod = 1
                             _outputFileName = StringTable.ReadString(946769) & _randomFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, _randomFactors(1))
                     End Select
                 Else        'non batch
@@ -654,6 +655,7 @@ Namespace Reporting
             CalculateChartData()
             ' Points are plotted only after the pass-2 calculation. Pass 1 goes straight to its
             ' report.
+            If Len(_dataFilePath) > 0 Then GoTo 20
             PlotPoints()
 
             If Len(_dataFilePath) > 0 Then GoTo 20
