@@ -245,7 +245,7 @@ Partial Friend NotInheritable Class ChartCalculator2
                         End If
                     Next
 
-                    If _chartPoints(_subgroupIndex).Xruns <> 0 Then
+                    If (_chartParams.ChartType = 1 AndAlso _chartPoints(_subgroupIndex).Xruns <> 0) OrElse (_chartParams.ChartType <> 1 AndAlso _chartPoints(_subgroupIndex).Rruns <> 0) Then
                         _chartParams.NumExceptions = _chartParams.NumExceptions + 1
                     End If
 
