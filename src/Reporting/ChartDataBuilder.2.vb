@@ -442,6 +442,7 @@ Namespace Reporting
 
       'Add Point Label.
       If _xbarParameters.PointLabelVar > 0 Then
+        ProcDataHelpers.ReadVarInfoFromActiveSheet(AppEnums.SettingKey.Three, _xbarParameters.PointLabelVar, _variableInfo)
         _values(_resultOffset).InternalType = ZENDEZO.Enums._InternalType.Text
         If Len(_variableInfo.Format) > 0 Then
           _values(_resultOffset).Format = _variableInfo.Format
