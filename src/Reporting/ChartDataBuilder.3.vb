@@ -122,6 +122,9 @@ Namespace Reporting
                                     _meanValue = 1
                                 End If
                             End If
+                            If _meanValue = 0 Then
+                                _dataOffset = 1
+                            End If
                             ' Except for type 3, a count larger than its subgroup size is
                             ' rejected, because the ratio would be above 1. Type 3 allows rates
                             ' above 1.
