@@ -410,6 +410,7 @@ Namespace Reporting
                 ' string between them. A contiguous block is titled by its first and last names
                 ' only, so columns 3 to 7 show just the names of 3 and 7.
                 If _categoryCount = 1 Then
+                    _reportTitle = ""
                     For _pageNumber = 1 To _xbarParams.NumVars
                         _reportTitle &= _factorsStratum(_pageNumber).VarNameLabel
                         If _pageNumber < _xbarParams.NumVars Then
@@ -499,8 +500,10 @@ Namespace Reporting
                 If _xbarParams.InputType = 1 Then
                     Select Case _xbarParams.CalcRows.Method
                         Case 4
+                            _xbarParams.CalcRows.RowKeepMethod = 1
                             _dataSourceName = StringTable.ReadString(946769) & _factorsBlock(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_xbarParams.KeepRowsCalcOneVal, _factorsBlock(1))
                         Case 5
+                            _xbarParams.CalcRows.RowKeepMethod = 1
                             _dataSourceName = StringTable.ReadString(946769) & _factorsError(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_xbarParams.RemoveRowsCalcOneVal, _factorsError(1))
                     End Select
                 Else
@@ -574,6 +577,9 @@ Namespace Reporting
             _stratumCount = 3
             _degreesOfFreedom = 2
             BuildChart()
+            If Len(_errorMessage) > 0 Then
+                GoTo ErrorExit
+            End If
             FillReportNotes()
             ' The header and settings report are written once, after both passes.
             ProcDataHelpers.WriteReportHeader(_panel, _heSettings, "")
