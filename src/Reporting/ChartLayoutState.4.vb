@@ -295,7 +295,7 @@ Namespace Reporting
 							_xbarParams.MaxCount = _seriesCount
 						End If
 						
-						If (_seriesCount > _clusterIndices(_chartIndex)) Then
+						If (_chartIndex > 0 AndAlso _seriesCount > _clusterIndices(_chartIndex)) Then
 							_clusterIndices(_chartIndex) = _seriesCount
 						End If
 						
@@ -351,8 +351,10 @@ Namespace Reporting
 								_subgroups(_lineWidth).SD = Math.Sqrt(_subgroups(_lineWidth).SD / (_seriesCount - 1))
 								' SD squared times (n - 1) gives back the sum of squares, so
 								' _zCoordinates / _weightValues is a pooled variance.
-								_zCoordinates(_chartIndex) += _subgroups(_lineWidth).SD * _subgroups(_lineWidth).SD * (_seriesCount - 1)
-								_weightValues(_chartIndex) += _seriesCount - 1
+								If (_chartIndex > 0) Then
+									_zCoordinates(_chartIndex) += _subgroups(_lineWidth).SD * _subgroups(_lineWidth).SD * (_seriesCount - 1)
+									_weightValues(_chartIndex) += _seriesCount - 1
+								End If
 								SpecialFunctions.AdjustLimit(_subgroups(_lineWidth).SD, _transformOffset, _transformScale)
 								If (_chartIndex > 0) Then
 									_rulerLengths(_chartIndex) += _subgroups(_lineWidth).SD
@@ -509,7 +511,7 @@ Namespace Reporting
 								If (_seriesCount > _xbarParams.MaxCount) Then
 									_xbarParams.MaxCount = _seriesCount
 								End If
-								If (_seriesCount > _clusterIndices(_chartIndex)) Then
+								If (_chartIndex > 0 AndAlso _seriesCount > _clusterIndices(_chartIndex)) Then
 									_clusterIndices(_chartIndex) = _seriesCount
 								End If
 								If (_chartIndex > 0) Then
@@ -548,8 +550,10 @@ Namespace Reporting
 									
 									If (_subgroups(_lineWidth).SD > 0.0#) Then
 										_subgroups(_lineWidth).SD = Math.Sqrt(_subgroups(_lineWidth).SD / (_seriesCount - 1))
-										_zCoordinates(_chartIndex) += _subgroups(_lineWidth).SD * _subgroups(_lineWidth).SD * (_seriesCount - 1)
-										_weightValues(_chartIndex) += _seriesCount - 1
+										If (_chartIndex > 0) Then
+											_zCoordinates(_chartIndex) += _subgroups(_lineWidth).SD * _subgroups(_lineWidth).SD * (_seriesCount - 1)
+											_weightValues(_chartIndex) += _seriesCount - 1
+										End If
 										SpecialFunctions.AdjustLimit(_subgroups(_lineWidth).SD, _transformOffset, _transformScale)
 										If (_chartIndex > 0) Then
 											_rulerLengths(_chartIndex) += _subgroups(_lineWidth).SD
@@ -634,7 +638,7 @@ Namespace Reporting
 				' become 0.
 				If (_yCoordinates(_chartIndex) > 1.0#) Then
 					_distanceSeries(_chartIndex) = _xCoordinates(_chartIndex) / _yCoordinates(_chartIndex)
-					If (_degreesOfFreedom = 1) Then
+					If (_degreesOfFreedom = 1 AndAlso _weightValues(_chartIndex) > 0.0#) Then
 						_lowerMatrix(_chartIndex, 1) = Math.Sqrt(_zCoordinates(_chartIndex) / _weightValues(_chartIndex))
 					End If
 				Else
@@ -718,7 +722,7 @@ Namespace Reporting
 						_correlationMatrix(_chartIndex, 1) = _residualValue
 						_smoothedMatrix(_chartIndex, 3) = 0.0#
 						_smoothedMatrix(_chartIndex, 2) = 0.0#
-						If (_rulerPositions(_chartIndex) > 0.0#) Then
+						If (_rulerPositions(_chartIndex) > 1.0#) Then
 							_tickPositions(_chartIndex) = _tickPositions(_chartIndex) / _rulerPositions(_chartIndex)
 							' Sample variance as (sum of squares - n * mean^2) / (n - 1). For 2, 4
 							' and 6 this is (56 - 48) / 2 = 4. The clamp below stops rounding from
@@ -753,7 +757,7 @@ Namespace Reporting
 				_baseMean = _dataMean
 				
 				' Column 0 holds the given sigma: 0, the single fixed value, or a per-chart value.
-				' Charts beyond _iterationCount reuse the value at _sampleIndex.
+				' Charts beyond _iterationCount reuse the value at _iterationCount.
 				If (_degreesOfFreedom = 1) Then
 					If (_decimalPlaces = 0) Then
 						_lowerMatrix(_chartIndex, 0) = 0.0#
@@ -762,7 +766,7 @@ Namespace Reporting
 					ElseIf (_chartIndex <= _iterationCount) Then
 						_lowerMatrix(_chartIndex, 0) = _expectedValues(_chartIndex)
 					Else
-						_lowerMatrix(_chartIndex, 0) = _expectedValues(_sampleIndex)
+						_lowerMatrix(_chartIndex, 0) = _expectedValues(_iterationCount)
 					End If
 				End If
 				
@@ -799,7 +803,9 @@ Namespace Reporting
 				' Column 1, the pooled SD, is taken as it is.
 				_lowerMatrix(_chartIndex, 2) = _correlationMatrix(_chartIndex, 2) / _baseMean
 				_lowerMatrix(_chartIndex, 3) = _smoothedMatrix(_chartIndex, 3) / _currentCenter
-				_lowerMatrix(_chartIndex, 1) = _smoothedMatrix(_chartIndex, 1)
+				If (_xbarParams.MaxCount > 1) Then
+					_lowerMatrix(_chartIndex, 1) = _smoothedMatrix(_chartIndex, 1)
+				End If
 				
 				' The estimates are copied before 741 overwrites column 0 with the chosen one.
 				For _pageNumber = 1 To 3
