@@ -228,19 +228,19 @@ Partial Friend NotInheritable Class ChartLayoutState
                     Dim mult As Double
                     Dim rplimit, rlimit As Double
                     If _xbarParams.PrimaryMult > 0 Then
-                        mult = (_subgroups(_lineWidth).Rprilimits.Upper - _xbarParams.rcenter(_subgroups(_lineWidth).Segment)) / _xbarParams.PrimaryMult
+                        mult = (_subgroups(_lineWidth).Rprilimits.Upper - _xbarParams.rcenter(System.Math.Abs(_subgroups(_lineWidth).Segment))) / _xbarParams.PrimaryMult
                     Else
                         mult = 0
                     End If
                     ' Ranges and standard deviations cannot go below zero, so the zone lines are
                     ' clipped at 0. Center 2 with mult 1 gives lower lines at 0, 0 and 1.
-                    rplimit = SpecialFunctions.MaxOf(_xbarParams.rcenter(_subgroups(_lineWidth).Segment) + mult * j, 0)
-                    rlimit = SpecialFunctions.MaxOf(_xbarParams.rcenter(_subgroups(_lineWidth).Segment) + mult * -j, 0)
+                    rplimit = SpecialFunctions.MaxOf(_xbarParams.rcenter(System.Math.Abs(_subgroups(_lineWidth).Segment)) + mult * j, 0)
+                    rlimit = SpecialFunctions.MaxOf(_xbarParams.rcenter(System.Math.Abs(_subgroups(_lineWidth).Segment)) + mult * -j, 0)
                     ChartPresets.AddDataPoint(_lineWidth, rlimit, rplimit, jar(lineIndex).Groups(1))
                     lineIndex += 1
                 Next    '   j
                 '         '  Add point to the region chart objects
-                ChartPresets.AddDataPoint(_lineWidth, _xbarParams.rcenter(_subgroups(_lineWidth).Segment), jar(2).Groups(1))
+                ChartPresets.AddDataPoint(_lineWidth, _xbarParams.rcenter(System.Math.Abs(_subgroups(_lineWidth).Segment)), jar(2).Groups(1))
             Next '   i
 
             '      '  Figure row range
@@ -269,8 +269,8 @@ Partial Friend NotInheritable Class ChartLayoutState
             '      '  Add points for run chart process line
             Dim rbar(2) As Double
             ' The trend line begins at subgroup high, so it matches the first plotted point.
-            rbar(1) = _xbarParams.arbar(_subgroups(high).Segment) + _xbarParams.brbar(_subgroups(high).Segment) * _firstRow
-            rbar(2) = _xbarParams.arbar(_subgroups(_xbarParams.obscount).Segment) + _xbarParams.brbar(_subgroups(_xbarParams.obscount).Segment) * _gridLineCount
+            rbar(1) = _xbarParams.arbar(System.Math.Abs(_subgroups(high).Segment)) + _xbarParams.brbar(System.Math.Abs(_subgroups(high).Segment)) * _firstRow
+            rbar(2) = _xbarParams.arbar(System.Math.Abs(_subgroups(_xbarParams.obscount).Segment)) + _xbarParams.brbar(System.Math.Abs(_subgroups(_xbarParams.obscount).Segment)) * _gridLineCount
             ChartPresets.AddDataPoint(high, rbar(1), jar(3).Groups(1))
             ChartPresets.AddDataPoint(_xbarParams.obscount, rbar(2), jar(3).Groups(1))
             '      '  define point label substitutes
