@@ -407,8 +407,8 @@ Partial Friend NotInheritable Class ChartNotesWriter
         End If
 
         If _parameters.PointLabelVar > 0 Then
-            ' This overwrites _varInfo. The format checks for the label and point-label items
-            ' therefore both read whichever variable was loaded last.
+            ' This overwrites _varInfo, so the format checks for the label and point-label items
+            ' below each reload their own variable.
             ProcDataHelpers.ReadVarInfoFromActiveSheet(AppEnums.SettingKey.Three, _parameters.PointLabelVar, _varInfo)
             LabelIndex = _parameters.NumVars + 2
             _auxiliaryTotal = LabelIndex
@@ -465,9 +465,10 @@ Partial Friend NotInheritable Class ChartNotesWriter
 
         If _parameters.InputType = 1 Then
             If _columnCount = 1 Then
+                _auxiliaryNote = ""
                 For _highlightIndex = 1 To _parameters.NumVars
-                    ' _auxiliaryNote may already hold the single-column response label, and this
-                    ' appends to it.
+                    ' _auxiliaryNote starts empty here, and each response label is appended to
+                    ' it.
                     _auxiliaryNote &= _factorLevels(_highlightIndex).VarNameLabel
                     If _highlightIndex < _parameters.NumVars Then _auxiliaryNote &= StringTable.ReadString(37484)
                 Next
@@ -480,6 +481,7 @@ Partial Friend NotInheritable Class ChartNotesWriter
 
         ' set the label var type and format
         If _parameters.LabelVar > 0 Then
+            ProcDataHelpers.ReadVarInfoFromActiveSheet(AppEnums.SettingKey.Three, _parameters.LabelVar, _varInfo)
             _valueItems(_auxiliaryIndex).InternalType = ZENDEZO.Enums._InternalType.Text
             If Len(_varInfo.Format) > 0 Then
                 _valueItems(_auxiliaryIndex).Format = _varInfo.Format
@@ -489,6 +491,7 @@ Partial Friend NotInheritable Class ChartNotesWriter
 
         ' set the point label var type and format
         If _parameters.PointLabelVar > 0 Then
+            ProcDataHelpers.ReadVarInfoFromActiveSheet(AppEnums.SettingKey.Three, _parameters.PointLabelVar, _varInfo)
             _valueItems(_auxiliaryTotal).InternalType = ZENDEZO.Enums._InternalType.Text
             If Len(_varInfo.Format) > 0 Then
                 _valueItems(_auxiliaryTotal).Format = _varInfo.Format
@@ -568,10 +571,12 @@ Partial Friend NotInheritable Class ChartNotesWriter
                 Select Case _parameters.CalcRows.Method
                     Case CalcMethodType.AllRows, CalcMethodType.DesignRowRange, CalcMethodType.SpecChartRowsConstant, CalcMethodType.SpecChartRowsFromAllRows
                     Case CalcMethodType.KeepOneRowType
+                        _parameters.CalcRows.RowKeepMethod = CalcRowSpecType.keeponevariable
                         _dataFilePath = StringTable.ReadString(946769) & _covariateFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(
                             _parameters.KeepRowsCalcOneVal, _covariateFactors(1)
                         )
                     Case CalcMethodType.RemoveOneRowType
+                        _parameters.CalcRows.RowKeepMethod = CalcRowSpecType.keeponevariable
                         _dataFilePath = StringTable.ReadString(946769) & _responseFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(
                             _parameters.RemoveRowsCalcOneVal, _responseFactors(1)
                         )
@@ -661,8 +666,11 @@ Partial Friend NotInheritable Class ChartNotesWriter
         _scatterNu = 3
         _plotMode = 2
         ComputeChartData()
-        ' Points are plotted before ErrorMessage is checked, so a failed pass-2 compute still
-        ' reaches PlotPoints.
+        ' Points are plotted only after ErrorMessage is checked, so a failed pass-2 compute does
+        ' not reach PlotPoints.
+        If Len(ErrorMessage) > 0 Then
+            GoTo DataHandler
+        End If
         PlotPoints()
         If Len(ErrorMessage) > 0 Then
             GoTo DataHandler
