@@ -622,7 +622,7 @@ Partial Friend NotInheritable Class ChartNotesWriter
                 ' freedom. Subgroups {1,2,3} and {5,7} give (2 + 2) / (2 + 1) = 1.33. With one
                 ' degree of freedom or none the value stays 0.
                 _scatterDeltas(_currentIndex) = _scatterXValues(_currentIndex) / _scatterYValues(_currentIndex)
-                If _plotMode = 1 Then
+                If _plotMode = 1 AndAlso _scatterWeights(_currentIndex) > 0.0# Then
                     ' The pooled standard deviation uses sums kept only for subgroups whose SD was
                     ' above zero, so a subgroup with no spread adds neither squares nor weight
                     ' here.
@@ -713,7 +713,7 @@ Partial Friend NotInheritable Class ChartNotesWriter
                     _gridWeights(_currentIndex, 1) = _paddingRatio
                     _rulerGrid(_currentIndex, 3) = 0.0#
                     _rulerGrid(_currentIndex, 2) = 0.0#
-                    If _barHeights(_currentIndex) > 0.0# Then
+                    If _barHeights(_currentIndex) > 1.0# Then
                         _barOffsets(_currentIndex) = _barOffsets(_currentIndex) / _barHeights(_currentIndex)
                         ' This is the standard deviation of the single values, taken from running
                         ' sums as (Σx² − n·mean²) / (n − 1). Values 2, 4, 6 give (56 − 48) / 2 =
@@ -759,14 +759,14 @@ Partial Friend NotInheritable Class ChartNotesWriter
                 Else
                     ' With StageType 0 every segment gets the one fixed sigma. Otherwise each
                     ' segment takes its own fitted value, and segments past _modelIterations take
-                    ' the entry at _modelDegrees.
+                    ' the entry at _modelIterations.
                     If _parameters.StageType = 0 Then
                         _surfaceWeights(_currentIndex, 0) = _parameters.FixedSigma
                     Else
                         If _currentIndex <= _modelIterations Then
                             _surfaceWeights(_currentIndex, 0) = _fittedValues(_currentIndex)
                         Else
-                            _surfaceWeights(_currentIndex, 0) = _fittedValues(_modelDegrees)
+                            _surfaceWeights(_currentIndex, 0) = _fittedValues(_modelIterations)
                         End If
                     End If
                 End If
@@ -811,7 +811,9 @@ Partial Friend NotInheritable Class ChartNotesWriter
             _surfaceWeights(_currentIndex, 2) = _gridWeights(_currentIndex, 2) / _derivedLimit
             _surfaceWeights(_currentIndex, 3) = _rulerGrid(_currentIndex, 3) / _lastMeanTotal
 
-            _surfaceWeights(_currentIndex, 1) = _rulerGrid(_currentIndex, 1)
+            If _parameters.MaxCount > 1 Then
+                _surfaceWeights(_currentIndex, 1) = _rulerGrid(_currentIndex, 1)
+            End If
             For _highlightIndex = 1 To 3
                 _sigmaTable(_currentIndex, _highlightIndex) = _surfaceWeights(_currentIndex, _highlightIndex)
                 _rangeValues(_currentIndex, _highlightIndex) = _rulerGrid(_currentIndex, _highlightIndex)
