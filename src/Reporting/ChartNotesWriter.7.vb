@@ -277,22 +277,22 @@ Partial Friend NotInheritable Class ChartNotesWriter
                     If _parameters.PrimaryMult > 0 Then
                         sigmaStep = _
                             (XbarPoints(CurrentIndex).Rprilimits.Upper - _
-                            _parameters.rcenter(XbarPoints(CurrentIndex).Segment)) / _
+                            _parameters.rcenter(Math.Abs(XbarPoints(CurrentIndex).Segment))) / _
                             _parameters.PrimaryMult
                     Else
                         sigmaStep = 0
                     End If
                     upperLine = _
-                        SpecialFunctions.Add(_parameters.rcenter(XbarPoints(CurrentIndex).Segment) + _
+                        SpecialFunctions.Add(_parameters.rcenter(Math.Abs(XbarPoints(CurrentIndex).Segment)) + _
                         sigmaStep * sigmaMultiple, 0)
                     lowerLine = _
-                        SpecialFunctions.Add(_parameters.rcenter(XbarPoints(CurrentIndex).Segment) + _
+                        SpecialFunctions.Add(_parameters.rcenter(Math.Abs(XbarPoints(CurrentIndex).Segment)) + _
                         sigmaStep * (-sigmaMultiple), 0)
                     ChartPresets.AddDataPoint(CurrentIndex, lowerLine, upperLine, _
                         lines(lineIndex).Groups(1))
                     lineIndex = CType(lineIndex + 1, ChartPresets.PlotLineIndex)
                 Next sigmaMultiple
-                ChartPresets.AddDataPoint(CurrentIndex, _parameters.rcenter(XbarPoints(CurrentIndex).Segment), _
+                ChartPresets.AddDataPoint(CurrentIndex, _parameters.rcenter(Math.Abs(XbarPoints(CurrentIndex).Segment)), _
                         lines(2).Groups(1))
             Next CurrentIndex
 
@@ -319,10 +319,10 @@ Partial Friend NotInheritable Class ChartNotesWriter
 
             ReDim trendValues(2)
             ' The trend starts at startIndex, so it begins at the first subgroup actually plotted.
-            trendValues(1) = _parameters.arbar(XbarPoints(startIndex).Segment) + _
-                _parameters.brbar(XbarPoints(startIndex).Segment) * FirstRow
-            trendValues(2) = _parameters.arbar(XbarPoints(_parameters.obscount).Segment) + _
-                    _parameters.brbar(XbarPoints(_parameters.obscount).Segment) * LastRow
+            trendValues(1) = _parameters.arbar(Math.Abs(XbarPoints(startIndex).Segment)) + _
+                _parameters.brbar(Math.Abs(XbarPoints(startIndex).Segment)) * FirstRow
+            trendValues(2) = _parameters.arbar(Math.Abs(XbarPoints(_parameters.obscount).Segment)) + _
+                    _parameters.brbar(Math.Abs(XbarPoints(_parameters.obscount).Segment)) * LastRow
             ChartPresets.AddDataPoint(startIndex, trendValues(1), lines(3).Groups(1))
             ChartPresets.AddDataPoint(_parameters.obscount, trendValues(2), lines(3).Groups(1))
 
