@@ -226,7 +226,6 @@ Partial Friend NotInheritable Class ChartPanelState
 
                 With _compNodeListB(_tickCount)
                     .Columns = CurrentRow
-                    _hitIndex = _hitIndex + 1
 
                     .Footer = ProcDataHelpers.FormatValueLabel(_compFlags, 0, 0, CurrentRow)
                 End With
