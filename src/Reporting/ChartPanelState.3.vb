@@ -79,6 +79,7 @@ Partial Friend NotInheritable Class ChartPanelState
                         Else
                             ' A non-numeric sale price raises _revisionNumber, so the row is not
                             ' stored and adds nothing to the sums.
+                            If _revisionNumber = 0 Then _maxComparables = _maxComparables - 1
                             _revisionNumber = _revisionNumber + 1
                         End If
                         If _revisionNumber = 0 Then
