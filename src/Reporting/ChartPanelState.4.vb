@@ -206,7 +206,7 @@ Partial Friend NotInheritable Class ChartPanelState
         ' Estimate 2 is the comparable with the smallest total absolute adjustment; estimate 3 is
         ' the plain average; estimate 4 is the closeness-weighted average.
         _residualsArray(2) = _compDataEntries(_orderArray(_groupCount)).SalePriceAdj(_adjustmentSteps)
-        _residualsArray(3) = _residualsArray(3) / _averageCount
+        _residualsArray(3) = _residualsArray(3) / Math.Min(_averageCount, _maxComparables)
         ' If every weight is zero the division is skipped rather than dividing by zero.
         If (_scaleX > 0) Then
             _residualsArray(4) = _residualsArray(4) / _scaleX
