@@ -35,6 +35,7 @@ Partial Friend Module ChartParameterTypes
             X.Label = Label
             X.Word1 = Word1
             X.Word2 = Word2
+            X.N = N
             Return X
         End Function
 
@@ -422,7 +423,7 @@ Partial Friend Module ChartParameterTypes
             X.MaxX = MaxX
             X.MaxY = MaxY
             X.Method = Method
-            X.MedianLifes = MedianLifes
+            If (Not (MedianLifes) Is Nothing) Then X.MedianLifes = CType(MedianLifes.Clone(), Double())
             X.Min = Min
             X.MinHazardRate = MinHazardRate
             X.MinHazardRateCL = MinHazardRateCL
@@ -612,6 +613,8 @@ Partial Friend Module ChartParameterTypes
 
             If (Not (rFirst) Is Nothing) Then X.rFirst = CType(rFirst.Clone(), Integer())
             If (Not (RLast) Is Nothing) Then X.RLast = CType(RLast.Clone(), Integer())
+            If (Not (rFirstHold) Is Nothing) Then X.rFirstHold = CType(rFirstHold.Clone(), Integer())
+            If (Not (RLastHold) Is Nothing) Then X.RLastHold = CType(RLastHold.Clone(), Integer())
             Return X
         End Function
 
@@ -684,6 +687,7 @@ Partial Friend Module ChartParameterTypes
         ''' </summary>
         Friend Function Clone() As Object
             Dim X As New QcParmsType
+            X.DataStructureType = DataStructureType
             X.MName = MName
             X.DFmt = DFmt
             X.Program = Program
@@ -991,6 +995,7 @@ Partial Friend Module ChartParameterTypes
         ''' </summary>
         Friend Function Clone() As Object
             Dim X As New QCXbarParmsType()
+            X.DataStructureType = DataStructureType
             X.MName = MName
             X.DFmt = DFmt
             X.Program = Program
