@@ -370,7 +370,7 @@ Partial Friend NotInheritable Class ChartParameters
 			' VarInfo is overwritten here when both label variables are set, so the format applied
 			' below always belongs to the variable in slot FillCode.
 			ProcDataHelpers.ReadVarInfoFromActiveSheet(AppEnums.SettingKey.Three, _chartParams.PointLabelVar, VarInfo)
-			FillCode = _chartParams.NumVars + 2
+			FillCode = FillCode + 1
 			MaxSlots = FillCode
 			ReDim Preserve FactorsMain(FillCode)
 			FactorsMain(FillCode) = FactorsRow(1)
@@ -510,8 +510,10 @@ Partial Friend NotInheritable Class ChartParameters
 					Case 2 'first n, consec, do nothing
 					Case 3 'last n, consec, do nothing
 					Case 4 'first n , notconsec
+						_chartParams.CalcRows.RowKeepMethod = 1
 						OutputPath = StringTable.ReadString(946769) + FactorsGroup(1).VarNameLabel + StringTable.ReadString(946784) + ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, FactorsGroup(1))
 					Case 5 'last n, not consec
+						_chartParams.CalcRows.RowKeepMethod = 1
 						OutputPath = StringTable.ReadString(946769) + FactorsBlock(1).VarNameLabel + StringTable.ReadString(946801) + ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, FactorsBlock(1))
 				End Select
 			Else
