@@ -551,7 +551,7 @@ Namespace Reporting
                 ' set to zero.
                 If EdgeValues(ViewIndex) > 1 Then
                     ForceVector(ViewIndex) = CenterPoints(ViewIndex) / EdgeValues(ViewIndex)
-                    If DegreesOfFreedom = 1 Then
+                    If DegreesOfFreedom = 1 AndAlso GradientValues(ViewIndex) > 0 Then
                         ResultMatrix(ViewIndex, 1) = Math.Sqrt(CornerValues(ViewIndex) / GradientValues(ViewIndex))
                     End If
                 Else
@@ -631,7 +631,7 @@ Namespace Reporting
                         MatrixB(ViewIndex, 1) = BufferValues(ViewIndex)
                         TransformMatrix(ViewIndex, 3) = 0
                         TransformMatrix(ViewIndex, 2) = 0
-                        If XValues(ViewIndex) > 0 Then
+                        If XValues(ViewIndex) > 1 Then
                             ZValues(ViewIndex) = ZValues(ViewIndex) / XValues(ViewIndex)
                             ' Sample variance from sums, (sum x^2 - n*mean^2)/(n-1). Example: 2,
                             ' 4, 6 gives (56 - 48)/2 = 4, so SD is 2. Rounding can make it
@@ -675,7 +675,7 @@ Namespace Reporting
                     ElseIf ViewIndex <= MaxIterations Then
                         ResultMatrix(ViewIndex, 0) = UpperLimits(ViewIndex)
                     Else
-                        ResultMatrix(ViewIndex, 0) = UpperLimits(IterationCount)
+                        ResultMatrix(ViewIndex, 0) = UpperLimits(MaxIterations)
                     End If
                 End If
 
@@ -716,7 +716,9 @@ Namespace Reporting
                 ' MaxCount. Column 1 already is a sigma.
                 ResultMatrix(ViewIndex, 2) = MatrixB(ViewIndex, 2) / VarianceValue
                 ResultMatrix(ViewIndex, 3) = TransformMatrix(ViewIndex, 3) / PlotWidth
-                ResultMatrix(ViewIndex, 1) = TransformMatrix(ViewIndex, 1)
+                If _chartParams.MaxCount > 1 Then
+                    ResultMatrix(ViewIndex, 1) = TransformMatrix(ViewIndex, 1)
+                End If
 
                 For LineCount = 1 To 3
                     DesignMatrix(ViewIndex, LineCount) = ResultMatrix(ViewIndex, LineCount)
