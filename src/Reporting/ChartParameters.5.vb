@@ -238,6 +238,12 @@ Partial Friend NotInheritable Class ChartParameters
                     UpdateSegmentRows(groupNumber)
                 End If
             Next Priority
+            'set the values for missing data in the last subgroup
+            If groupNumber > 0 And caseNumber < _chartParams.SubgroupSize Then
+                For fillIndex = caseNumber + 1 To _chartParams.SubgroupSize
+                    CellValues(groupNumber, fillIndex) = -1.7E+308
+                Next fillIndex
+            End If
         Else 'We are listing X values
             groupNumber = 1
             caseNumber = 0
