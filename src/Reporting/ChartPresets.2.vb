@@ -825,9 +825,9 @@ Partial Module ChartPresets
 
             yScale = (axisYMax - axisYMin) / (dataYMax - dataYMin)
 
-            ' Only the scale factors are tested. With both exactly 1, no point is shifted by
-            ' axisXMin - dataXMin and no clamping or range recount happens.
-            If xScale <> 1 Or yScale <> 1 Then
+            ' The points are remapped when a scale factor is not 1 or an axis start differs from
+            ' its data start, so a range of equal width but a different start is still shifted.
+            If xScale <> 1 Or yScale <> 1 Or axisXMin <> dataXMin Or axisYMin <> dataYMin Then
 
                 For scaleLine = 0 To plotData.MaxDataIndex
 
@@ -873,8 +873,8 @@ Partial Module ChartPresets
                                 End If
 
                                 If Not boundYMin = -1.7E+308 Then
-                                    .XYData(pointNo).Lower = SpecialFunctions.MaxValue(.XYData(pointNo).Lower, boundYMin)
-                                    .XYData(pointNo).Upper = SpecialFunctions.MaxValue(.XYData(pointNo).Upper, boundYMin)
+                                    If Not .XYData(pointNo).Lower = -1.7E+308 Then .XYData(pointNo).Lower = SpecialFunctions.MaxValue(.XYData(pointNo).Lower, boundYMin)
+                                    If Not .XYData(pointNo).Upper = -1.7E+308 Then .XYData(pointNo).Upper = SpecialFunctions.MaxValue(.XYData(pointNo).Upper, boundYMin)
                                 End If
 
                                 ' Rebuilds the group ranges from the clamped values, so they stay
