@@ -345,8 +345,8 @@ Partial Module ChartPresets
             If .CustomLabel = 0 Then
               Select Case groupId
                 Case 1 : labelText = "Upper Mean UCL"
-                Case 2 : labelText = "In Control"
-                Case 3 : labelText = "Out of Control"
+                Case 2 : labelText = "Out of Control"
+                Case 3 : labelText = "Raw Data"
                 Case Else : Exit Select
               End Select
             Else
