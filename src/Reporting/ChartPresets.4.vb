@@ -476,7 +476,7 @@ Partial Module ChartPresets
             End If
         End With
         With plot.Axis(1)
-            layType = plot.Axis(0).Label.LayType
+            layType = .Label.LayType
             If .Label.Rotation(layType) = 3 Then
                 ChartRenderer2.MeasureTextLineRounded(.Label, rightTextWidth, rightTextHeight, gfx)
                 Select Case .Label.HortAlign(layType)
