@@ -124,12 +124,12 @@ Partial Module ChartPresets
                                         If .Lower <> -1.7E+308 Then
                                             numLower += 1
                                             lowerX(numLower) = .X
-                                            lowerY(numLower) = .Upper
+                                            lowerY(numLower) = .Lower
                                         End If
                                     ElseIf .Upper <> -1.7E+308 Then
                                         numUpper += 1
                                         upperX(numUpper) = .X
-                                        upperY(numUpper) = .Lower
+                                        upperY(numUpper) = .Upper
                                     End If
                                 End If
                             End With
