@@ -268,7 +268,7 @@ Loop22:
                     Call PlotRenderer3.FillTemplateText(plot.Legend.Label, plotIn.SPL)
                     Call PlotRenderer3.FillTemplateText(plot.Legend.Label2, plotIn.SPL)
                     If worker.CancellationPending Then
-                        Exit Sub
+                        GoTo RestoreTexts
                     End If
                     ' Must follow ApplyAxisScale, because the Maximum and Minimum copied into Meta
                     ' below come from this step.
@@ -355,7 +355,7 @@ Loop22:
                     Call DrawLegendEntries(2, plot, Gr)
                     Call LegendLayout.FitLegendLayout(plot.PD.DataWidth, plot.PD.DataHeight, plot.Legend)
                     If worker.CancellationPending Then
-                        Exit Sub
+                        GoTo RestoreTexts
                     End If
                     Call FormatLineValueLabels(plot, plotData, Gr)
 
@@ -391,7 +391,7 @@ Loop22:
                     plot.Axis(1).Intercept = plot.Meta.Intercept(plot.Meta.YAxisIndex)
                     plot.Axis(1).Slope = plot.Meta.Slope(plot.Meta.YAxisIndex)
                     If worker.CancellationPending Then
-                        Exit Sub
+                        GoTo RestoreTexts
                     End If
                     Call AxisHelper.DrawAxisElement(-1, plot.Axis(0), plot.Meta, Gr)
                     Call AxisHelper.DrawAxisElement(-1, plot.Axis(1), plot.Meta, Gr)
@@ -404,7 +404,7 @@ Loop22:
                         ' Cancellation is checked before each page item, so a cancelled job leaves
                         ' a partly painted metafile.
                         If (worker.CancellationPending) Then
-                            Exit Sub
+                            GoTo RestoreTexts
                         End If
                         Dim pageItem As Integer = plot.SubOrder(orderIndex)
                         Select Case pageItem
@@ -427,7 +427,7 @@ Loop22:
                                 If plot.Axis(3).TickMajor.Active Then xTicksShown = True
                                 If plot.Axis(3).TickMinor.Active Then xTicksShown = True
 
-                                Call AxisHelper.DrawAxisElement(6, plot.Axis(3), plot.Meta, Gr)
+                                If xTicksShown Then Call AxisHelper.DrawAxisElement(6, plot.Axis(3), plot.Meta, Gr)
                             Case 2
                                 ' The grid of axis 3 is drawn only when axis 2 has none, so at
                                 ' most one X grid is painted. The extra lines are drawn in either
@@ -525,6 +525,7 @@ Loop22:
                     Next
                 End Using
             End Using
+RestoreTexts:
 
             ' Each text filled from SPL before drawing is passed back to RestoreTextLine here.
             ' Both lists must change together.
