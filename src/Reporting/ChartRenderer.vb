@@ -194,7 +194,7 @@ Namespace Reporting
 								GroupGrp1(NumGroup) = VBoxPlotIn.XYData(IRow).Grp1
 							Else
 								' Collect Other points 
-								If TransY1 <= CDbl(pBarChart.OtherValue) Then
+								If TransY1 <= OtherNum Then
 									If iPlot = 0 Then
 										NumGroup += 1
 										GroupRow(NumGroup) = IRow
@@ -323,10 +323,10 @@ Namespace Reporting
 							' In either sort order one operand is the grand total and the other is
 							' the largest single bar. For bars 5,3,2 descending, Sum(3,0)=10 and
 							' Sum(1,0)=5.
-							YTotal = SpecialFunctions.Add(pBarChart.BoxData.Sum(pBarChart.BoxData.NumGrp1s, 0), pBarChart.BoxData.Sum(1, 0))
+							If pBarChart.BoxData.NumGrp1s > 0 Then YTotal = SpecialFunctions.Add(pBarChart.BoxData.Sum(pBarChart.BoxData.NumGrp1s, 0), pBarChart.BoxData.Sum(1, 0))
 					End Select
 					YMin = 0
-					If IsYLog Then AxisWindowAutoscaleMinMax(pBarChart.PlotData.PointCount, VBoxPlotIn.SPL.NumGrp1s, YMin, YTotal, MidGap, pBarChart.BoxData.Sum, pBarChart.Axis(pBarChart.Meta.LoNum), GPlotArray, pBarChart.BarS.Stack, pBarChart.AxisScale)
+					If IsYLog AndAlso NumGroup > 0 Then AxisWindowAutoscaleMinMax(pBarChart.PlotData.PointCount, VBoxPlotIn.SPL.NumGrp1s, YMin, YTotal, MidGap, pBarChart.BoxData.Sum, pBarChart.Axis(pBarChart.Meta.LoNum), GPlotArray, pBarChart.BarS.Stack, pBarChart.AxisScale)
 					' With no bars, the axes get a unit span from the last transformed values, so
 					' axis scaling never receives an empty range.
 					If NumGroup = 0 Then
@@ -383,7 +383,7 @@ Namespace Reporting
 					PlotRenderer3.FillTemplateText(pBarChart.Legend.Label, VBoxPlotIn.SPL)
 					PlotRenderer3.FillTemplateText(pBarChart.Legend.Label2, VBoxPlotIn.SPL)
 					' - - - - 
-					If pBackgroundWorker.CancellationPending Then Exit Sub
+					If pBackgroundWorker.CancellationPending Then GoTo RestoreLabels
 					' - - - - 
 
 					PlotRenderer3.ComputeAxisRange(pBarChart.Axis(pBarChart.Meta.LoNum))
@@ -434,7 +434,7 @@ Namespace Reporting
 
 					LegendLayout.FitLegendLayout(pBarChart.PlotData.DataWidth, pBarChart.PlotData.DataHeight, pBarChart.Legend)
 					' - - - - 
-					If pBackgroundWorker.CancellationPending Then Exit Sub
+					If pBackgroundWorker.CancellationPending Then GoTo RestoreLabels
 					' - - - - 
 
 					BarChartRenderer.LayoutBarChart(pBarChart, M)
@@ -471,7 +471,7 @@ Namespace Reporting
 					pBarChart.Axis(pBarChart.Meta.HiNum).Intercept = pBarChart.Meta.Intercept(iY)
 					pBarChart.Axis(pBarChart.Meta.HiNum).Slope = pBarChart.Meta.Slope(iY)
 					' - - - - 
-					If pBackgroundWorker.CancellationPending Then Exit Sub
+					If pBackgroundWorker.CancellationPending Then GoTo RestoreLabels
 					' - - - - 
 
 					AxisHelper.DrawAxisPart(-1, pBarChart.Axis(pBarChart.Meta.LoVert), pBarChart.Meta, M)
@@ -504,7 +504,7 @@ Namespace Reporting
 					For iOrder = 0 To pBarChart.NumOrder
 
 						' - - - - 
-						If pBackgroundWorker.CancellationPending Then Exit Sub
+						If pBackgroundWorker.CancellationPending Then GoTo RestoreLabels
 						' - - - - 
 						JX = LineNum(pBarChart.Order(iOrder))
 						Select Case JX
@@ -619,7 +619,9 @@ Namespace Reporting
 									Test = True
 								End If
 
-								AxisHelper.DrawAxisPart(6, pBarChart.Axis(pBarChart.Meta.LoHort), pBarChart.Meta, M)
+								If Test Then
+									AxisHelper.DrawAxisPart(6, pBarChart.Axis(pBarChart.Meta.LoHort), pBarChart.Meta, M)
+								End If
 							Case 7
 								If pBarChart.Axis(pBarChart.Meta.LoVert).Line.Active = 1 Then
 									AxisHelper.DrawAxisPart(7, pBarChart.Axis(pBarChart.Meta.LoVert), pBarChart.Meta, M)
@@ -707,6 +709,7 @@ Namespace Reporting
 					Next
 				End Using
 			End Using
+RestoreLabels:
 			' recover labels altered above
 			PlotRenderer3.RestoreTextLine(pBarChart.Axis(pBarChart.Meta.HighGroup).Label)
 			PlotRenderer3.RestoreTextLine(pBarChart.Axis(pBarChart.Meta.LowGroup).Label)
