@@ -333,7 +333,7 @@ Module ChartRenderer2
             End If
 
             If bars(index).BorderType = 2 Then
-                bars(index).BorderColor = CInt(slices.Group(index).Fill.Clone)
+                bars(index).BorderColor = slices.Group(index).BorderColor.SolidColor.ToArgb
                 bars(index).BorderColorTransparency = slices.Group(index).BorderColorTransparency
             End If
             Dim borderWidth As Integer
@@ -445,7 +445,7 @@ Module ChartRenderer2
                     If plot.PD.GroupVars(4) > 0 Then barSymbols(index).Brsh.Pattern = symbols(index).Brsh.Pattern
                 End If
                 ' assign pen
-                barSymbols(index).PN.Pen = AxisScaling.CreatePen(barSymbols(index).PN.Color, barSymbols(index).PN.Pattern, barTemplate.Sym.PN.Width)
+                barSymbols(index).PN.Pen = AxisScaling.CreatePen(barSymbols(index).PN.Color, barSymbols(index).PN.Pattern, barSymbols(index).PN.Width)
                 ResetBrushStyle(barSymbols(index).Brsh)
             Next
         End If
@@ -810,6 +810,7 @@ Module ChartRenderer2
                     .Style.Width = savedWidth
                 End If
             End With
+            linePen.Dispose()
 
         End If
 
@@ -1773,7 +1774,7 @@ Module ChartRenderer2
         End If
 
         ' Do right label
-        layType = plot.Axis(0).Label.LayType
+        layType = plot.Axis(1).Label.LayType
         If (plot.Axis(1).Label.Rotation(layType) = 3) Then
 
             MeasureTextLineRounded(plot.Axis(1).Label, labelWidth, labelHeight, canvas)
@@ -2362,7 +2363,7 @@ Module ChartRenderer2
         End If
 
         ' Do right label
-        layType = plot.Axis(0).Label.LayType
+        layType = plot.Axis(1).Label.LayType
         If (plot.Axis(1).Label.Rotation(layType) = 3) Then
             MeasureTextLineRounded(plot.Axis(1).Label, labelWidth, labelHeight, canvas)
 
@@ -2946,7 +2947,7 @@ Module ChartRenderer2
         End If
 
         ' Do right label
-        layType = plot.Axis(0).Label.LayType
+        layType = plot.Axis(1).Label.LayType
         If (plot.Axis(1).Label.Rotation(layType) = 3) Then
 
             MeasureTextLineRounded(plot.Axis(1).Label, labelWidth, labelHeight, canvas)
