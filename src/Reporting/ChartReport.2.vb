@@ -151,7 +151,7 @@ Namespace Reporting
             ' steps of 20 until it exceeds the needed count. For example, with 28 terms stored and
             ' 5 more coming, 33 > 30, so Rows becomes 50 and the array is resized to 51.
             Rows = 30
-            ReDim Data.BetaNames(Rows)
+            ReDim Data.BetaNames(Rows + 1)
             Columns = 0
             ' Each model line takes four panel slots: group at n-1, term spec at n, type at n+1
             ' and bound spec at n+2. This covers n = 3, 7, ..., 343. A line with a blank term spec
