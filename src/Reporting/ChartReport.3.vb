@@ -93,7 +93,7 @@ Namespace Reporting
                     If Height > 0 Then
                         ' -1.7E+308 marks a missing value. If either side is missing the cell is
                         ' left blank rather than computed from the marker.
-                        If MinimumValue = -1.7E+308 Or MaximumValue = -1.7E+308 Then
+                        If MinimumValue = -1.7E+308 Or MaximumValue = -1.7E+308 OrElse MinimumValue + MaximumValue = 0 Then
                             ProcDataHelpers.WriteCellText("", Math.Abs(Data.Indices(CurrentRow)), Height)
                         Else
                             ' Share of the maximum in the sum: minimum 1 and maximum 3 give 0.75.
