@@ -634,14 +634,14 @@ Module ChartTitleBuilder
                             If Len(valueTexts(k, column)) > 0 Then
                                 tempStr = tempStr & valueTexts(k, column)
                             Else
-                                tempStr = tempStr & ListSamples.FormatNumberValue(values(0, column), GlobalSettings.RowHeaders(formats(k)))
+                                tempStr = tempStr & ListSamples.FormatNumberValue(values(k, column), GlobalSettings.RowHeaders(formats(k)))
                             End If
 
 
                         ElseIf Len(valueTexts(k, column)) > 0 Then
                             tempStr = tempStr & valueTexts(k, column)
                         Else
-                            tempStr = tempStr & ListSamples.FormatNumberValue(1 - values(0, column), GlobalSettings.RowHeaders(formats(k)))
+                            tempStr = tempStr & ListSamples.FormatNumberValue(1 - values(k, column), GlobalSettings.RowHeaders(formats(k)))
                         End If
                     ElseIf titles.KFlag = k Then
 
