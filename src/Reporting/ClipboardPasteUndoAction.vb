@@ -68,7 +68,14 @@ Namespace Reporting
                 _sheet.Models.Selection.ClearSelection()
                 ' Selects the whole pasted block, repeats included, not just the source lines.
                 _sheet.Models.Selection.SetSelection(range.Row, range.Column, _pasteRowCount, _pasteColumnCount)
-                ApplyPaste(_isDataSheet)
+                Try
+                    ApplyPaste(_isDataSheet)
+                Catch
+                    ' The block is put back as it was before the paste, then the error is passed on.
+                    SheetFileHelpers.PasteTextToRange(_sheet, _sourceRange, _restoreText, False)
+                    AppHost.Forms.GetActiveForm().IsPasting = False
+                    Throw
+                End Try
                 If _isDataSheet = True Then
                     ' The +1 matches the one-based row and column positions also passed to
                     ' WriteCellValue.
@@ -116,6 +123,7 @@ Namespace Reporting
                     SheetFileHelpers.PasteTextToRange(_sheet, _sourceRange, _restoreText, False)
                 End If
             Else
+                AppHost.Forms.GetActiveForm().IsPasting = False
                 Return False
             End If
             If _isDataSheet = True Then
@@ -142,6 +150,7 @@ Namespace Reporting
             Dim fieldIndex As Integer
             Dim blockColumn As Integer
             Dim lineIndex As Integer
+            Dim lineFields As Integer
             Try
                 ' Each line becomes a row and each field a column. counter is the one-based output
                 ' row across all repeats. Example: 2 lines of 3 fields into a 4x6 selection gives
@@ -153,12 +162,13 @@ Namespace Reporting
                             If counter Mod 1000 = 0 Then
                                 ProcDataHelpers.SetStatusMessage(StringTable.ReadString(1449758) & _sourceRange.Row + counter, True, True)
                             End If
-                            ' Each line is split again here. _cols takes this line's own field
+                            ' Each line is split again here. lineFields takes this line's own field
                             ' count, so a short line writes fewer cells.
-                            _cols = SeriesModule.SplitByAnyChar(_lines(lineNo), StringTable.ReadString(279731), _fields)
+                            lineFields = SeriesModule.SplitByAnyChar(_lines(lineNo), StringTable.ReadString(279731), _fields)
                             fieldIndex = 0
                             For columnBlock As Integer = 1 To _columnRepeat
-                                For fieldNo As Integer = 1 To _cols
+                                fieldIndex = (columnBlock - 1) * _cols
+                                For fieldNo As Integer = 1 To lineFields
                                     fieldIndex = fieldIndex + 1
                                     ProcDataHelpers.WriteCellValue(_sheet, _sourceRange.Row + counter, _sourceRange.Column + fieldIndex, _fields(fieldNo))
                                 Next
@@ -175,10 +185,11 @@ Namespace Reporting
                             If lineIndex Mod 100 = 0 Then
                                 ProcDataHelpers.SetStatusMessage(StringTable.ReadString(1449783) & _sourceRange.Column + counter, True, True)
                             End If
-                            _rows = SeriesModule.SplitByAnyChar(_lines(lineIndex), StringTable.ReadString(279731), _fields)
+                            lineFields = SeriesModule.SplitByAnyChar(_lines(lineIndex), StringTable.ReadString(279731), _fields)
                             fieldIndex = 0
                             For rowBlock As Integer = 1 To _rowRepeat
-                                For fieldNo As Integer = 1 To _rows
+                                fieldIndex = (rowBlock - 1) * _rows
+                                For fieldNo As Integer = 1 To lineFields
                                     fieldIndex = fieldIndex + 1
                                     ' Numeric text is stored as Double. This path converts and the
                                     ' horizontal path writes the raw text.
@@ -196,8 +207,14 @@ Namespace Reporting
                 ProcDataHelpers.SetStatusMessage("", False, False)
                 Cursor.Current = Cursors.Default
             Catch ex As Exception
+                ProcDataHelpers.SetStatusMessage("", False, False)
+                Cursor.Current = Cursors.Default
+                If lockLayout Then
+                    AppHost.Forms.GetActiveForm().GetSpreadControl().ResumeLayout()
+                End If
+                Throw
             End Try
-            ' Placed after the Try so the layout is resumed even when a write throws.
+            ' Resumed here on success; the Catch resumes it before passing the error on.
             If lockLayout Then
                 AppHost.Forms.GetActiveForm().GetSpreadControl().ResumeLayout()
             End If
@@ -225,8 +242,11 @@ Namespace Reporting
                         _pasteText = _pasteText & StringTable.ReadString(388016)
                     End If
                     _lineCount = SpecialFunctions.MeasureWidth(SeriesModule.SplitByAnyChar(_pasteText, StringTable.ReadString(388016), _lines) - 1, 1)
-                    ' The grid width comes from the first line only.
+                    ' The grid width comes from the widest line, so every field lies in the block.
                     _fieldCount = SeriesModule.SplitByAnyChar(_lines(1), StringTable.ReadString(279731), _fields)
+                    For lineNo As Integer = 2 To _lineCount
+                        _fieldCount = SpecialFunctions.MeasureWidth(_fieldCount, SeriesModule.SplitByAnyChar(_lines(lineNo), StringTable.ReadString(279731), _fields))
+                    Next
                     ' Transposing swaps which count runs down and which runs across.
                     If _isVertical = False Then
                         _rows = _lineCount
@@ -258,7 +278,7 @@ Namespace Reporting
                             cancel = True
                             Return
                         Else
-                            AppHost.Forms.GetActiveForm().EnsureColumnCount(_targetRange.Row + _rows, 10)
+                            AppHost.Forms.GetActiveForm().EnsureRowCount(_targetRange.Row + _rows, 100)
                         End If
                     End If
                     _targetRowCount = _targetRange.RowCount
