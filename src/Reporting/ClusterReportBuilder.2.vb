@@ -429,6 +429,13 @@ Namespace Reporting
             Next
 
             With _sectionItems(0)
+                ' Stops if either group has no positive total weight, before either comparison
+                ' runs.
+                If .Rulers(0).Tensor(1, 0, 0) <= 0 Or .Rulers(0).Tensor(2, 0, 0) <= 0 Then
+                    _title = StringTable.ReadString(1046574)
+                    GoTo L2
+                End If
+
                 ' The first estimate uses only rows whose fourth factor matched Format (Status 1).
                 ' Column 1 counts rows whose third factor did not match Prefix, and column 2
                 ' counts those that did. Index 0 of each dimension is left unused.
@@ -455,13 +462,6 @@ Namespace Reporting
                 .ClusterTwo.PFlag = 1
                 .ClusterTwo.NClusters = .Bins
                 Call ClusterProportionTests.ComputeClusterComparison(.ClusterTwo)
-
-                ' Stops if neither group has positive total weight. Both comparisons have already
-                ' run by this point.
-                If .Rulers(0).Tensor(1, 0, 0) <= 0 And .Rulers(0).Tensor(2, 0, 0) <= 0 Then
-                    _title = StringTable.ReadString(1046574)
-                    GoTo L2
-                End If
             End With
 
             'Report
