@@ -48,8 +48,10 @@ Namespace Reporting
                 CallByName(CObj(panel.Controls(StringTable.ReadString(45480)))(cellIndex), StringTable.ReadString(45512), CallType.Let, CallByName(panel.Controls(StringTable.ReadString(566291)), StringTable.ReadString(45512), CallType.Get))
             ElseIf spec.numBins > 0 Then
                 labelText = StringTable.ReadString(260363) & New String("0"c, spec.numBins)
+                CallByName(CObj(panel.Controls(StringTable.ReadString(45480)))(cellIndex), StringTable.ReadString(45512), CallType.Let, labelText)
             Else
                 labelText = StringTable.ReadString(5922)
+                CallByName(CObj(panel.Controls(StringTable.ReadString(45480)))(cellIndex), StringTable.ReadString(45512), CallType.Let, labelText)
             End If
             CallByName(CObj(panel.Controls(StringTable.ReadString(45480)))(cellIndex), StringTable.ReadString(566302), CallType.Let, ColorTranslator.FromOle(entry.BaseType))
         End Sub
@@ -692,7 +694,7 @@ Namespace Reporting
                             .Shade = 1
                         Case 29, 34, 43, 57, 71, 85, 99, 113, 127, 141, 155, 169, 181
                             .Shade = 2
-                        Case 183, 198, 211, 241, 259, 260, 261, 262
+                        Case 183, 198, 211, 241, 259, 260, 261, 262, 316
                             .Shade = 2
                         Case 1, 2, 3, 4, 5, 6, 16, 44, 72, 100, 128, 156, 170
                             .Shade = 3
@@ -712,7 +714,7 @@ Namespace Reporting
                             .Shade = 6
                         Case 8, 9, 10, 11, 12, 13, 14, 20, 48, 76, 104, 132, 160
                             .Shade = 7
-                        Case 188, 203, 216, 246, 267, 268, 269, 270
+                        Case 188, 203, 216, 246, 267, 268, 269, 270, 321
                             .Shade = 7
                         Case 21, 35, 49, 63, 77, 90, 91, 105, 119, 133, 147, 161, 175
                             .Shade = 8
