@@ -225,6 +225,7 @@ Friend NotInheritable Class ColumnFormatUndoAction
                 SheetFileHelpers.PasteTextToRange(AppHost.ActiveDataFactory.GetActiveForm().Sheet, mrgeRangeAfterClear, mstrCellData, False)
             End If
         Else
+            AppHost.ActiveDataFactory.GetActiveForm()._autoRecalcFlag = False
             Return False
         End If
 
