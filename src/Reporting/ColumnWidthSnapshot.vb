@@ -30,6 +30,7 @@ Friend NotInheritable Class ColumnWidthSnapshot
         If performedOnce Then
             doStuff()
         End If
+        performedOnce = True
 
         For i = 1 To myWidthAction.Count
             For j = myWidthAction.Ranges(i).StartRow To myWidthAction.Ranges(i).StartColumn
