@@ -43,6 +43,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
             savedMarkers(_rowIndex) = Markers(_rowIndex)
         Next _rowIndex
         Passes = 0
+        Total = Precision
 
         Do
             Girder = 0
