@@ -64,8 +64,11 @@ Namespace Reporting
         End If
       Next
 
-      ' With no counted rows this returns before any sorting and leaves _errorMessage unchanged.
-      If Shift2 < 1 Then Return
+      ' With no counted rows this sets the no-data message and returns before any sorting.
+      If Shift2 < 1 Then
+        _errorMessage = _messages(17)
+        Return
+      End If
 
       Turn = 0
       For Group = 1 To Sample
