@@ -141,9 +141,8 @@ Partial Friend NotInheritable Class ConfidenceLimitCalculator
                             _rowValues(5) = ListSamples.FormatNumberValue(.Restraints(1).Value, _options.Header)
 
                             _rowValues(1) = StringTable.ReadString(181901)
-                        Else
-                            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), _options.Rows, _rowValues(3), _options.Rows, _rowValues(4), _options.Rows, _rowValues(5), _options.Rows, _rowValues(6), _options.Rows, _rowValues(7), _options.Rows, _rowValues(8), _options.Rows, _rowValues(9), _options.Rows, _rowValues(10), _options.Rows, _writer, "", 0)
                         End If
+                        AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), _options.Rows, _rowValues(3), _options.Rows, _rowValues(4), _options.Rows, _rowValues(5), _options.Rows, _rowValues(6), _options.Rows, _rowValues(7), _options.Rows, _rowValues(8), _options.Rows, _rowValues(9), _options.Rows, _rowValues(10), _options.Rows, _writer, "", 0)
                     End If
 
                 End With
