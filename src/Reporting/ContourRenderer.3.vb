@@ -545,7 +545,7 @@ Partial Module ContourRenderer
         End If
 
         'Position user-rotated right labels
-        j = d.Axis(0).Label.LayType
+        j = d.Axis(1).Label.LayType
         If d.Axis(1).Label.Rotation(j) = 3 Then
             Dim LabWidth As Integer
             Dim LabHeight As Integer
