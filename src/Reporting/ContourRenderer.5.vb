@@ -195,7 +195,7 @@ Partial Module ContourRenderer
             Loop
 
             'Now do the same for the maximum end of the slider
-            Do While zLevels(plot.PlotData.NumGroups) >= plot.ZAxis.Ref.DataMax
+            Do While plot.PlotData.NumGroups > 0 AndAlso zLevels(plot.PlotData.NumGroups) >= plot.ZAxis.Ref.DataMax
                 plot.PlotData.NumGroups = plot.PlotData.NumGroups - 1
 
                 ReDim Preserve zLevels(plot.PlotData.NumGroups)
@@ -610,7 +610,7 @@ Partial Module ContourRenderer
                 ys(k) = plot.Axis(0).Ref.Minimum
             End If
         Next k
-        Call MergeSegment(x1, y1, x2, y2, groupIdx, levels(groupIdx), plot.ContourStyle)
+        Call MergeSegment(xs(1), ys(1), xs(2), ys(2), groupIdx, levels(groupIdx), plot.ContourStyle)
 
     End Sub
 
