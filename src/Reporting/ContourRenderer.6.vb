@@ -361,6 +361,8 @@ Partial Module ContourRenderer
                         ' The exclusions stay on gr after this sub returns, so later drawing on gr
                         ' is clipped by them.
                         gr.ExcludeClip(clipRegion)
+                        clipRegion.Dispose()
+                        path.Dispose()
                     End If
                 End With
             Next lineIndex
