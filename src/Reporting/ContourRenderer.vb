@@ -222,7 +222,7 @@ Partial Module ContourRenderer
                 PlotRenderer3.FillTemplateText(plot.Legend.Label, plotInput.SPL)
                 PlotRenderer3.FillTemplateText(plot.Legend.Label2, plotInput.SPL)
 
-                If worker.CancellationPending Then Exit Sub
+                If worker.CancellationPending Then GoTo RestoreTemplates
 
                 PlotRenderer3.ComputeAxisRange(plot.Axis(0))
                 PlotRenderer3.ComputeAxisRange(plot.Axis(1))
@@ -347,7 +347,7 @@ Partial Module ContourRenderer
                 ' The legend is fitted to the data area before LayoutPlotArea places the plot.
                 LegendLayout.FitLegendLayout(plot.PlotData.DataWidth, plot.PlotData.DataHeight, plot.Legend)
 
-                If worker.CancellationPending Then Exit Sub
+                If worker.CancellationPending Then GoTo RestoreTemplates
 
                 LayoutPlotArea(plot, gr)
 
@@ -384,7 +384,7 @@ Partial Module ContourRenderer
                 plot.Axis(2).Intercept = plot.Meta.Intercept(plot.Meta.XAxisIndex) : plot.Axis(2).Slope = plot.Meta.Slope(plot.Meta.XAxisIndex)
                 plot.Axis(0).Intercept = plot.Meta.Intercept(plot.Meta.YAxisIndex) : plot.Axis(0).Slope = plot.Meta.Slope(plot.Meta.YAxisIndex)
                 plot.Axis(1).Intercept = plot.Meta.Intercept(plot.Meta.YAxisIndex) : plot.Axis(1).Slope = plot.Meta.Slope(plot.Meta.YAxisIndex)
-                If worker.CancellationPending Then Exit Sub
+                If worker.CancellationPending Then GoTo RestoreTemplates
 
                 Call AxisHelper.DrawAxisPart(-1, plot.Axis(0), plot.Meta, gr)
                 Call AxisHelper.DrawAxisPart(-1, plot.Axis(1), plot.Meta, gr)
@@ -402,7 +402,7 @@ Partial Module ContourRenderer
                 For j As Integer = 0 To plot.NumOrder
                     ' Cancellation is checked before each element. A cancel here leaves the
                     ' elements drawn so far in the metafile.
-                    If worker.CancellationPending Then Exit Sub
+                    If worker.CancellationPending Then GoTo RestoreTemplates
                     elementType = orderIndex(plot.Order(j))
                     Select Case elementType
                         Case 17
@@ -447,7 +447,9 @@ Partial Module ContourRenderer
                             If plot.Axis(3).TickMinor.Active Then
                                 tickActive = True
                             End If
-                            Call AxisHelper.DrawAxisPart(6, plot.Axis(3), plot.Meta, gr)
+                            If tickActive Then
+                                Call AxisHelper.DrawAxisPart(6, plot.Axis(3), plot.Meta, gr)
+                            End If
 
                         Case 3
 
@@ -602,8 +604,9 @@ Partial Module ContourRenderer
             End Using
         End Using
 
-        ' Undoes the template fills made before drawing. It is reached only when the method runs
-        ' to the end, not on an early Exit Sub.
+RestoreTemplates:
+        ' Undoes the template fills made before drawing. It is reached when the method runs to
+        ' the end or is cancelled after the fills, not on an earlier Exit Sub.
         PlotRenderer3.RestoreTextLine(plot.Axis(2).Label)
         PlotRenderer3.RestoreTextLine(plot.Axis(3).Label)
         PlotRenderer3.RestoreTextLine(plot.Axis(0).Label)
