@@ -434,12 +434,12 @@ Module ContrastBuilder
                         ' freedom are processed.
                         ChartHelpers.PollForCancel()
                         For df_i = 1 To .Terms(t).NumDF
+                            v = .Terms(t).df(df_i)
                             k = StringTable.ReadString(1251018) & .Terms(t).NameCase & StringTable.ReadString(1152839) & v
                             With c
                                 StyleMapper.AppendLine(.RichTextBox_Notes, k)
                             End With
 
-                            v = .Terms(t).df(df_i)
                             MixedModelCalculator.ComputeLsMeanContrast(t, v, e.Alpha, e.Model)
                             If .COV.NumCombos > 0 Then
                                 ' Slot 0 keeps the unadjusted row from ComputeLsMeanContrast.
