@@ -504,8 +504,10 @@ Namespace Reporting
                 If _chartParams.InputType = 1 Then
                     Select Case _chartParams.CalcRows.Method
                         Case 4
+                            _chartParams.CalcRows.RowKeepMethod = 1
                             OutputPath = StringTable.ReadString(946769) & CovariateFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, CovariateFactors(1))
                         Case 5
+                            _chartParams.CalcRows.RowKeepMethod = 1
                             OutputPath = StringTable.ReadString(946769) & ResponseFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, ResponseFactors(1))
                     End Select
                 Else
