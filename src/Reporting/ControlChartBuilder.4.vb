@@ -247,7 +247,7 @@ Namespace Reporting
                         If (GridLines > _chartParams.MaxCount) Then
                             _chartParams.MaxCount = GridLines
                         End If
-                        If (GridLines > ClassIndices(CurrentSubgroup)) Then
+                        If (CurrentSubgroup > 0 AndAlso GridLines > ClassIndices(CurrentSubgroup)) Then
                             ClassIndices(CurrentSubgroup) = GridLines
                         End If
                         If (CurrentSubgroup > 0) Then
@@ -288,8 +288,10 @@ Namespace Reporting
                                 ' and Samples by 2. Only subgroups with nonzero spread reach this
                                 ' point, while Xs and Ys above include every subgroup of two or
                                 ' more values.
-                                Zs(CurrentSubgroup) += _subgroups(DecimalPlaces).SD * _subgroups(DecimalPlaces).SD * (GridLines - 1)
-                                Samples(CurrentSubgroup) += GridLines - 1
+                                If (CurrentSubgroup > 0) Then
+                                    Zs(CurrentSubgroup) += _subgroups(DecimalPlaces).SD * _subgroups(DecimalPlaces).SD * (GridLines - 1)
+                                    Samples(CurrentSubgroup) += GridLines - 1
+                                End If
                                 SpecialFunctions.AdjustLimit(_subgroups(DecimalPlaces).SD, Right, Left)
                                 If (CurrentSubgroup > 0) Then
                                     Ticks(CurrentSubgroup) += _subgroups(DecimalPlaces).SD
@@ -416,7 +418,7 @@ Namespace Reporting
                                 If (GridLines > _chartParams.MaxCount) Then
                                     _chartParams.MaxCount = GridLines
                                 End If
-                                If (GridLines > ClassIndices(CurrentSubgroup)) Then
+                                If (CurrentSubgroup > 0 AndAlso GridLines > ClassIndices(CurrentSubgroup)) Then
                                     ClassIndices(CurrentSubgroup) = GridLines
                                 End If
                                 If (CurrentSubgroup > 0) Then
@@ -448,8 +450,10 @@ Namespace Reporting
                                     Next
                                     If (_subgroups(DecimalPlaces).SD > 0.0) Then
                                         _subgroups(DecimalPlaces).SD = Math.Sqrt(_subgroups(DecimalPlaces).SD / (GridLines - 1))
-                                        Zs(CurrentSubgroup) += _subgroups(DecimalPlaces).SD * _subgroups(DecimalPlaces).SD * (GridLines - 1)
-                                        Samples(CurrentSubgroup) += GridLines - 1
+                                        If (CurrentSubgroup > 0) Then
+                                            Zs(CurrentSubgroup) += _subgroups(DecimalPlaces).SD * _subgroups(DecimalPlaces).SD * (GridLines - 1)
+                                            Samples(CurrentSubgroup) += GridLines - 1
+                                        End If
                                         SpecialFunctions.AdjustLimit(_subgroups(DecimalPlaces).SD, Right, Left)
                                         If (CurrentSubgroup > 0) Then
                                             Ticks(CurrentSubgroup) += _subgroups(DecimalPlaces).SD
@@ -525,7 +529,7 @@ Namespace Reporting
                 ' freedom. The pooled SD goes to ErrorTable column 1 only for SampleSize 1.
                 If (Ys(CurrentSubgroup) > 1.0) Then
                     Phases(CurrentSubgroup) = Xs(CurrentSubgroup) / Ys(CurrentSubgroup)
-                    If (SampleSize = 1) Then
+                    If (SampleSize = 1 AndAlso Samples(CurrentSubgroup) > 0.0) Then
                         ErrorTable(CurrentSubgroup, 1) = Math.Sqrt(Zs(CurrentSubgroup) / Samples(CurrentSubgroup))
                     End If
                 Else
@@ -602,7 +606,7 @@ Namespace Reporting
                         CovarianceMatrix(CurrentSubgroup, 1) = AspectRatio
                         Weights(CurrentSubgroup, 3) = 0.0
                         Weights(CurrentSubgroup, 2) = 0.0
-                        If (XCoordinates(CurrentSubgroup) > 0.0) Then
+                        If (XCoordinates(CurrentSubgroup) > 1.0) Then
                             ' ZCoordinates is replaced by the segment mean here; the next line
                             ' relies on it holding the mean, not the sum.
                             ZCoordinates(CurrentSubgroup) = ZCoordinates(CurrentSubgroup) / XCoordinates(CurrentSubgroup)
@@ -640,7 +644,7 @@ Namespace Reporting
                 CenterY = CombinedVariance
                 ' For SampleSize 1, sigma column 0 is zero when PageCount is 0 and FixedSigma when
                 ' StageType is 0. Otherwise it is the staged prediction, with segments past
-                ' ConvergenceCount reusing the entry at IterationLimit.
+                ' ConvergenceCount reusing the last entry.
                 If (SampleSize = 1) Then
                     If (PageCount = 0) Then
                         ErrorTable(CurrentSubgroup, 0) = 0.0
@@ -649,7 +653,7 @@ Namespace Reporting
                     ElseIf (CurrentSubgroup <= ConvergenceCount) Then
                         ErrorTable(CurrentSubgroup, 0) = Predictions(CurrentSubgroup)
                     Else
-                        ErrorTable(CurrentSubgroup, 0) = Predictions(IterationLimit)
+                        ErrorTable(CurrentSubgroup, 0) = Predictions(ConvergenceCount)
                     End If
                 End If
                 ' Range-chart centre is sigma times CenterY. The SD-chart centre is sigma itself
@@ -684,7 +688,9 @@ Namespace Reporting
                 ' constants for MaxCount, or for size 2 with single values.
                 ErrorTable(CurrentSubgroup, 2) = CovarianceMatrix(CurrentSubgroup, 2) / CenterY
                 ErrorTable(CurrentSubgroup, 3) = Weights(CurrentSubgroup, 3) / GrandMean
-                ErrorTable(CurrentSubgroup, 1) = Weights(CurrentSubgroup, 1)
+                If (_chartParams.MaxCount > 1) Then
+                    ErrorTable(CurrentSubgroup, 1) = Weights(CurrentSubgroup, 1)
+                End If
                 For PanelIndex = 1 To 3
                     CountMatrix(CurrentSubgroup, PanelIndex) = ErrorTable(CurrentSubgroup, PanelIndex)
                     AltCenterMatrix(CurrentSubgroup, PanelIndex) = Weights(CurrentSubgroup, PanelIndex)
