@@ -217,18 +217,18 @@ Namespace Reporting
 						If _chartParams.PrimaryMult > 0 Then
 							' This has the same one-sigma width as the mean chart, measured from
 							' the range center of the subgroup's segment.
-							R_Multiple = (_subgroups(DecimalPlaces).Rprilimits.Upper - _chartParams.rcenter(_subgroups(DecimalPlaces).Segment)) / _chartParams.PrimaryMult
+							R_Multiple = (_subgroups(DecimalPlaces).Rprilimits.Upper - _chartParams.rcenter(Abs(_subgroups(DecimalPlaces).Segment))) / _chartParams.PrimaryMult
 						Else
 							R_Multiple = 0
 						End If
-						X2_Lim = SpecialFunctions.Add(_chartParams.rcenter(_subgroups(DecimalPlaces).Segment) + R_Multiple * J, 0)
-						X1_Lim = SpecialFunctions.Add(_chartParams.rcenter(_subgroups(DecimalPlaces).Segment) + R_Multiple * -J, 0)
+						X2_Lim = SpecialFunctions.Add(_chartParams.rcenter(Abs(_subgroups(DecimalPlaces).Segment)) + R_Multiple * J, 0)
+						X1_Lim = SpecialFunctions.Add(_chartParams.rcenter(Abs(_subgroups(DecimalPlaces).Segment)) + R_Multiple * -J, 0)
 
 
 						Call ChartPresets.AddDataPoint(DecimalPlaces, X1_Lim, X2_Lim, QCPoint(LineIndex).Groups(1))
 						LineIndex = CType(LineIndex + 1, ChartPresets.PlotLineIndex)
 					Next J
-					Call ChartPresets.AddDataPoint(DecimalPlaces, _chartParams.rcenter(_subgroups(DecimalPlaces).Segment), QCPoint(2).Groups(1))
+					Call ChartPresets.AddDataPoint(DecimalPlaces, _chartParams.rcenter(Abs(_subgroups(DecimalPlaces).Segment)), QCPoint(2).Groups(1))
 				Next DecimalPlaces
 
 				Select Case _chartParams.CalcRows.Method
@@ -250,8 +250,8 @@ Namespace Reporting
 				' render CLs
 				Dim Lim(2) As Double
 				' The trend starts at X2 so it lines up with the first plotted point.
-				Lim(1) = _chartParams.arbar(_subgroups(X2).Segment) + _chartParams.brbar(_subgroups(X2).Segment) * PageNumber
-				Lim(2) = _chartParams.arbar(_subgroups(_chartParams.obscount).Segment) + _chartParams.brbar(_subgroups(_chartParams.obscount).Segment) * FillPattern
+				Lim(1) = _chartParams.arbar(Abs(_subgroups(X2).Segment)) + _chartParams.brbar(Abs(_subgroups(X2).Segment)) * PageNumber
+				Lim(2) = _chartParams.arbar(Abs(_subgroups(_chartParams.obscount).Segment)) + _chartParams.brbar(Abs(_subgroups(_chartParams.obscount).Segment)) * FillPattern
 
 				Call ChartPresets.AddDataPoint(X2, Lim(1), QCPoint(3).Groups(1))
 				Call ChartPresets.AddDataPoint(_chartParams.obscount, Lim(2), QCPoint(3).Groups(1))
