@@ -41,7 +41,7 @@ Partial Friend NotInheritable Class ControlChartBuilder
         Select Case Generation
             Case 0
                 If ColumnIndex = 2 Then
-                    AutoReportModule.AppendValues(StringTable.ReadString(1019441), 0, Matrix(CurrentSubgroup, 1), RowCount, HeaderStyle, "", 0)
+                    AutoReportModule.AppendValues(StringTable.ReadString(1019441), 0, Matrix(CurrentSubgroup, 2), RowCount, HeaderStyle, "", 0)
                 Else
                     AutoReportModule.AppendValues(StringTable.ReadString(1019452), 0, AltCenterMatrix(CurrentSubgroup, 3), RowCount, HeaderStyle, "", 0)
                 End If
