@@ -579,7 +579,7 @@ Namespace Reporting
                     ' summed degrees of freedom. For subgroups (4, 6, 8) and (1, 3), that is (8 +
                     ' 2) / (2 + 1) = 3.33.
                     _sampleValues(_bandCount) = _xCoordinates(_bandCount) / _yCoordinates(_bandCount)
-                    If _chartMode = 1 Then
+                    If _chartMode = 1 AndAlso _nodeValues(_bandCount) > 0.0 Then
                         _stressGrid(_bandCount, 1) = Math.Sqrt(_zCoordinates(_bandCount) / _nodeValues(_bandCount))
                     End If
                 Else
@@ -654,7 +654,7 @@ Namespace Reporting
                         _heatFluxGrid(_bandCount, 2) = 0.0
                         ' Sample variance from running sums is (sum of squares - n * mean^2) / (n
                         ' - 1). Values 2, 4, 6 give (56 - 48) / 2 = 4, so the SD is 2.
-                        If _weights(_bandCount) > 0.0 Then
+                        If _weights(_bandCount) > 1.0 Then
                             _moments(_bandCount) = _moments(_bandCount) / _weights(_bandCount)
                             _heatFluxGrid(_bandCount, 1) = (_forces(_bandCount) - _moments(_bandCount) * _moments(_bandCount) * _weights(_bandCount)) / (_weights(_bandCount) - 1.0)
                             ' Rounding in the subtraction can go slightly below zero, so the
@@ -696,7 +696,7 @@ Namespace Reporting
                     ElseIf _bandCount <= _nodeCount Then
                         _stressGrid(_bandCount, 0) = _nodeCoordinates(_bandCount)
                     Else
-                        _stressGrid(_bandCount, 0) = _nodeCoordinates(_elementCount)
+                        _stressGrid(_bandCount, 0) = _nodeCoordinates(_nodeCount)
                     End If
                 End If
                 _massMatrix(_bandCount, 0) = _stressGrid(_bandCount, 0) * _maxLoad
@@ -728,7 +728,9 @@ Namespace Reporting
                 ' is S-bar over _rangeCenter.
                 _stressGrid(_bandCount, 2) = _massMatrix(_bandCount, 2) / _maxLoad
                 _stressGrid(_bandCount, 3) = _heatFluxGrid(_bandCount, 3) / _rangeCenter
-                _stressGrid(_bandCount, 1) = _heatFluxGrid(_bandCount, 1)
+                If _parameters.MaxCount > 1 Then
+                    _stressGrid(_bandCount, 1) = _heatFluxGrid(_bandCount, 1)
+                End If
                 For _pageNumber = 1 To 3
                     _sigmaValues(_bandCount, _pageNumber) = _stressGrid(_bandCount, _pageNumber)
                     _f1Table(_bandCount, _pageNumber) = _heatFluxGrid(_bandCount, _pageNumber)
