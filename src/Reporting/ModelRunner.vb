@@ -117,6 +117,7 @@ ErrorFree:
 SimpleMlErr:
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
             SeriesModule.ShowFatalMessage(state.StatusString)
+            GoTo DoneLbl
         End Sub
     End Class
 End Namespace
