@@ -179,6 +179,7 @@ L2:
 
 
         SeriesModule.ShowFatalMessage(state.ErrorMessage)
+        GoTo L0
 
     End Sub
 
