@@ -231,7 +231,7 @@ On Error GoTo ErrorHandler
             ValueKinds(PlotOptionOne) = CType(PrimaryCurve.Model.Vars(PlotOptionOne).Var.Clone(), Values.ValueType)
             ' The offset slot is given the TextOrNumeric type.
             If PlotOptionOne = PrimaryCurve.Pages Then ValueKinds(PlotOptionOne).InternalType = ZENDEZO.Enums._InternalType.TextOrNumeric
-            If PlotOptionOne > PrimaryCurve.Version And PlotOptionOne <= PrimaryCurve.Model.NumXVars + PrimaryCurve.Retries Then ValueKinds(PlotOptionOne).InternalType = ZENDEZO.Enums._InternalType.TextOrNumeric
+            If PlotOptionOne > PrimaryCurve.Version And PlotOptionOne <= PrimaryCurve.Model.NumXVars Then ValueKinds(PlotOptionOne).InternalType = ZENDEZO.Enums._InternalType.TextOrNumeric
             ' ScaleOne ends as the largest VarNo among all model variables.
             If ScaleOne < PrimaryCurve.Model.Vars(PlotOptionOne).Var.VarNo Then
                 ScaleOne = PrimaryCurve.Model.Vars(PlotOptionOne).Var.VarNo
