@@ -36,6 +36,22 @@ Public Class ArmaToolkitTests
     End Sub
 
     <Fact>
+    Public Sub MarksTheFailureWhenMovingAverageResidualsDiverge()
+        ' MA(1) with coefficient 2 on 80 ones: each residual is 1 plus twice the one before, so it
+        ' passes 1E+20 at t = 67 while every series value stays 1. The pass stops there and -100
+        ' in the sum of squares marks the failure.
+        Dim series(81), residuals(81), backcast(81) As Double
+        For t As Integer = 1 To 80
+            series(t) = 1
+        Next
+        Dim arCoefficients(0) As Double
+        Dim maCoefficients() As Double = {0, 2.0}
+        Dim sumOfSquares As Double
+        ArmaToolkit.FilterResiduals(residuals, series, backcast, arCoefficients, maCoefficients, 0, 80, 80, 0, 0, 1, sumOfSquares)
+        Assert.Equal(-100.0, sumOfSquares)
+    End Sub
+
+    <Fact>
     Public Sub ArimaFitsTheAutoregressiveCoefficientOnBackForecastSquares()
         ' AR(1) without a mean on 20 values. The sum of squares is that of the errors
         ' y(t) - phi y(t - 1) for t = 2 to 20 plus those of the first value and of four
