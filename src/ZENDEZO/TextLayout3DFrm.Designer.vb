@@ -476,7 +476,7 @@ Partial Class TextLayout3DFrm
         Me.Button1.Name = "Button1"
         Me.Button1.Size = New System.Drawing.Size(100, 35)
         Me.Button1.TabIndex = 2
-        Me.Button1.Text = "OK"
+        Me.Button1.Text = "Cancel"
         Me.Button1.UseVisualStyleBackColor = True
         '
         'Button2
@@ -487,7 +487,7 @@ Partial Class TextLayout3DFrm
         Me.Button2.Name = "Button2"
         Me.Button2.Size = New System.Drawing.Size(100, 35)
         Me.Button2.TabIndex = 1
-        Me.Button2.Text = "Cancel"
+        Me.Button2.Text = "OK"
         Me.Button2.UseVisualStyleBackColor = True
         '
         'TextLayout3DFrm
