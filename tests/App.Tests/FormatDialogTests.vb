@@ -78,6 +78,26 @@ Public Class FormatDialogTests
     End Sub
 
     ''' <summary>
+    ''' The 3D surface plot's title layout button opens the 3D text layout dialog the way the plot
+    ''' opens it (AxisHelper.EditLayout3D); the user sets the left margin to 7 and presses OK, and the
+    ''' title keeps that margin.
+    ''' </summary>
+    <Fact>
+    Public Sub LayoutDialogOkKeepsTheTitlesEditedMargin()
+        Dim title As LegendStructures.TextLineStructure
+        title.InitPlainText8(1)
+        Dim dialog As ZENDEZO.TextLayout3DFrm = AppHost.Forms.GetTextLayout3DForm()
+        AddHandler dialog.Shown,
+            Sub()
+                dialog.Spin_MarginAbove.Value = 7
+                dialog.Panel1.Controls.OfType(Of System.Windows.Forms.Button)().First(Function(b) b.Text = "OK").PerformClick()
+            End Sub
+        AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank0, 0, "", title, ZENDEZO.Enums._FormType.SurfacePlot3DFrm)
+
+        Assert.Equal(7, title.MarginAbove(0))
+    End Sub
+
+    ''' <summary>
     ''' The start's settings of symbols, colours and fills (RunStartup, behind LoadSpreadSkins), with
     ''' no saved settings: the alternate symbols get their defaults as ChartDimension.SetDefaults
     ''' gives them on a first run (AssignShapes), without its read of the settings file.

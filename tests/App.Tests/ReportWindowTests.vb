@@ -60,6 +60,19 @@ Public Class ReportWindowTests
     End Sub
 
     ''' <summary>
+    ''' A table row written with a wrap width whose first cell is empty (Nothing) and whose next
+    ''' cell holds text, as a procedure's WriteValues call gives it: the row lands in the report's
+    ''' table with its text in column 2.
+    ''' </summary>
+    <Fact>
+    Public Sub RowWithAnEmptyFirstCellAndAWidthIsWritten()
+        Dim report As New Reporting2.HeType
+        AutoReportModule.WriteValues(Nothing, "mean", report, "", 40)
+        Assert.Equal(1, report.AutoReport.NumRows)
+        Assert.Contains("mean", CStr(report.AutoReport.TableData(1, 2)))
+    End Sub
+
+    ''' <summary>
     ''' View > Next page steps the caret a page on through a report of several pages, and the
     ''' toolbar's previous-page button (CopyButton, through DispatchToolbarClick) steps it back.
     ''' </summary>
