@@ -28,6 +28,7 @@ Partial Friend NotInheritable Class ControlChartBuilder3
             _chartParams.cl4upper(_segmentIndex) = _chartParams.Mean(_segmentIndex) + 4.0 * _chartParams.Sigma(_segmentIndex)
 
             _chartParams.capcount(_segmentIndex) = 0.0
+            _missingCount = 0
             For _segmentIndex2 = 1 To _chartParams.obscount
                 ' Every 1000 observations the loop checks for cancel and reports progress to the
                 ' notes panel.
@@ -197,11 +198,10 @@ NextNextx:  Next
 
                     End If
 
-                    If _chartParams.capcount(_segmentIndex) > 1.0 Then
+                    If _chartParams.capcount(_segmentIndex) > 1.0 AndAlso _chartParams.capcount(_segmentIndex) <> 3.0 Then
                         _dataScale = _chartParams.capcount(_segmentIndex) - 1.0
                         ' This is an approximate variance of Cpk, with n = capcount and n - 1 in
-                        ' _dataScale. Only capcount > 1 is checked before dividing by _dataScale -
-                        ' 2.
+                        ' _dataScale. capcount 3 is skipped, as _dataScale - 2 would then be zero.
                         _plotHeight = _chartParams.cpk(_segmentIndex) * _chartParams.cpk(_segmentIndex) / (2.0 * (_dataScale - 2.0)) * (1.0 + 6.0 / _dataScale)
                         _plotHeight = _plotHeight + _dataScale / (9.0 * (_dataScale - 2.0)) / _chartParams.capcount(_segmentIndex)
                         _chartScale = DistributionFunctions.NormalQuantile(_yOffset / 2.0)
