@@ -152,7 +152,7 @@ Partial Friend NotInheritable Class TwoSampleReport
 
             ReDim OutputRow(12)
             OutputRow(1) = ListSamples.FormatNumberValue(TTestResult.Unequal.Diff, NumberFormat)
-            OutputRow(2) = ListSamples.FormatNumberValue(TTestResult.Unequal.SE, NumberFormat)
+            OutputRow(2) = ListSamples.FormatNumberValue(TTestResult.Unequal.SE, DecimalFormat)
             OutputRow(3) = ListSamples.FormatNumberValue(TTestResult.Unequal.df, StringTable.ReadString(560258))
             OutputRow(5) = ListSamples.FormatNumberValue(_titleCell, ProbFormat)
             OutputRow(6) = ListSamples.FormatNumberValue(_legendItem, ProbFormat)
