@@ -482,7 +482,7 @@ Partial Friend Class ReportBuilder10
       MultiGroupAnalysis.ClassifyBound(_tTestPrimary.Unequal.TValue, _tTestPrimary.Unequal.TprobUpper, _resultCache, _tagValue, _topMargin, _pageNumber)
       ReDim _values(12)
       _values(1) = ListSamples.FormatNumberValue(_tTestPrimary.Unequal.Diff, _yAxisLabel)
-      _values(2) = ListSamples.FormatNumberValue(_tTestPrimary.Unequal.SE, _yAxisLabel)
+      _values(2) = ListSamples.FormatNumberValue(_tTestPrimary.Unequal.SE, _commentText)
       _values(3) = ListSamples.FormatNumberValue(_tTestPrimary.Unequal.df, StringTable.ReadString(560258))
       _values(4) = ListSamples.FormatNumberValue(_sourceData, _legendText)
       _values(5) = ListSamples.FormatNumberValue(_dataTable, _legendText)
