@@ -165,6 +165,34 @@ Public Class ProcedureTests
     End Sub
 
     <Fact>
+    Public Sub BlandAltmanWithOneReadingPerMethodKeepsTheLimitsStandardError()
+        ' The pairs above read as two sets of readings (layout 1), one reading of each method per
+        ' subject: every subject mean is its reading (Mh 1), so the within-subject terms add
+        ' nothing to the limit's variance and its standard error stays Sqrt(1.7 / 5 + 1.7^2 / 4 *
+        ' 1.959964^2 / (2 * 1.7)) = 1.0753197, not 0 / 0.
+        ProcedureRun.TypeColumns({10, 12, 14, 16, 18}, {11, 12, 16, 15, 20})
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(69)
+        panel.PanelObjects(14).V(0) = 1
+        panel.PanelObjects(2).V(0) = "1"
+        panel.PanelObjects(3).V(0) = "2"
+        panel.PanelObjects(53).V(0) = "95"
+        panel.PanelObjects(51).V(0) = "1.96"
+        panel.PanelObjects(41).V(0) = "0.05"
+        For Each checkSlot As Integer In {21, 22, 40}
+            panel.PanelObjects(checkSlot).V(0) = 1
+        Next
+
+        Dim procId As Integer = 307
+        Dim newProc As New BlandAltmanReport
+        newProc.GenerateReport(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.DoesNotContain("NaN", report)
+        Assert.Contains("1.07531", report)
+    End Sub
+
+    <Fact>
     Public Sub PairedProportionsTestTakesMcNemarsChiSquareOfTheDiscordantPairs()
         ' A paired two-by-two table typed into the panel: 10 pairs yes/yes, 30 yes/no, 20 no/yes
         ' and 40 no/no. The proportions are (10 + 30) / 100 = 0.4 and (10 + 20) / 100 = 0.3, so the
@@ -293,6 +321,27 @@ Public Class ProcedureTests
         Assert.Contains("Observed value: 6", report)
         Assert.Contains("Mean of the bootstrap distribution: 2.926", report)
         Assert.Contains("Bootstrap bias-corrected estimate: 3.074", report)
+    End Sub
+
+    <Fact>
+    Public Sub BootstrapOfOneSampleWithoutGroupsGivesTheReportWindowBack()
+        ' Procedure 12 with the response column alone and no group column: one sample gives no
+        ' pair to compare, so the run ends early, but the report window it disabled at the start
+        ' is enabled again.
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.TwoSampleTTestPanel()
+        panel.PanelObjects(126).V(0) = ""
+        panel.PanelObjects(39).V(0) = "7"
+        panel.PanelObjects(102).V(0) = 1
+        panel.PanelObjects(105).V(0) = "200"
+        panel.PanelObjects(107).V(0) = "1"
+        panel.PanelObjects(110).V(0) = "95"
+
+        Dim procId As Integer = 12
+        Dim newProc As New BoxPlotBuilder4
+        newProc.LoadPanelData(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        Assert.True(GlobalSettings.LastOutputForm.Enabled)
     End Sub
 
     <Fact>
