@@ -165,7 +165,7 @@ Namespace Reporting
             Sp.Labels.TextLabel2 = ""
             If _predictorIndex = 1 And _interceptFlag = 1 Then
                 If _regressionResults.StressA = 0 Then
-                    Select Case Sp.Labels.Distribution
+                    Select Case _regressionResults.distribution
                         Case "1" : Sp.Labels.XVar = StringTable.ReadString(937597) + _variableNames(_predictorIndex + 1) + StringTable.ReadString(37224)
                         Case "2", "4", "6", "8" : Sp.Labels.XVar = StringTable.ReadString(945302) + _variableNames(_predictorIndex + 1) + StringTable.ReadString(37224)
                         Case "3", "5", "7" : Sp.Labels.XVar = _variableNames(_predictorIndex + 1)
