@@ -183,17 +183,17 @@ Partial Friend NotInheritable Class ChartCalculator2
                 For i = 3 To 1 Step -1
                     Dim mult As Double
                     If _chartParams.PrimaryMult > 0 Then
-                        mult = (_chartPoints(_subgroupIndex).Rprilimits.Upper - _chartParams.rcenter(_chartPoints(_subgroupIndex).Segment)) / _chartParams.PrimaryMult
+                        mult = (_chartPoints(_subgroupIndex).Rprilimits.Upper - _chartParams.rcenter(Math.Abs(_chartPoints(_subgroupIndex).Segment))) / _chartParams.PrimaryMult
                     Else
                         mult = 0
                     End If
-                    Dim up As Double = SpecialFunctions.Add(_chartParams.rcenter(_chartPoints(_subgroupIndex).Segment) + mult * i, 0)
-                    Dim low As Double = SpecialFunctions.Add(_chartParams.rcenter(_chartPoints(_subgroupIndex).Segment) + mult * (-i), 0)
+                    Dim up As Double = SpecialFunctions.Add(_chartParams.rcenter(Math.Abs(_chartPoints(_subgroupIndex).Segment)) + mult * i, 0)
+                    Dim low As Double = SpecialFunctions.Add(_chartParams.rcenter(Math.Abs(_chartPoints(_subgroupIndex).Segment)) + mult * (-i), 0)
                     ChartPresets.AddDataPoint(_subgroupIndex, low, up, pnl(lineIdx).Groups(1))
                     lineIdx += 1
                 Next i
 
-                ChartPresets.AddDataPoint(_subgroupIndex, _chartParams.rcenter(_chartPoints(_subgroupIndex).Segment), pnl(2).Groups(1))
+                ChartPresets.AddDataPoint(_subgroupIndex, _chartParams.rcenter(Math.Abs(_chartPoints(_subgroupIndex).Segment)), pnl(2).Groups(1))
 
             Next _subgroupIndex
 
@@ -208,8 +208,8 @@ Partial Friend NotInheritable Class ChartCalculator2
 
             Dim ycen(2) As Double
             ' The trend is arbar + brbar * row, evaluated at the first and last rows of the span.
-            ycen(1) = _chartParams.arbar(_chartPoints(1).Segment) + _chartParams.brbar(_chartPoints(1).Segment) * _dataRowIndex
-            ycen(2) = _chartParams.arbar(_chartPoints(_chartParams.obscount).Segment) + _chartParams.brbar(_chartPoints(_chartParams.obscount).Segment) * _lastRow
+            ycen(1) = _chartParams.arbar(Math.Abs(_chartPoints(1).Segment)) + _chartParams.brbar(Math.Abs(_chartPoints(1).Segment)) * _dataRowIndex
+            ycen(2) = _chartParams.arbar(Math.Abs(_chartPoints(_chartParams.obscount).Segment)) + _chartParams.brbar(Math.Abs(_chartPoints(_chartParams.obscount).Segment)) * _lastRow
             ChartPresets.AddDataPoint(1, ycen(1), pnl(3).Groups(1))
             ChartPresets.AddDataPoint(_chartParams.obscount, ycen(2), pnl(3).Groups(1))
 
