@@ -197,18 +197,18 @@ Partial Friend NotInheritable Class ChartParameters
         x = ChartPresets.PlotLineIndex.PointSymbolSix
         For segval = 3 To 1 Step -1
           If _chartParams.PrimaryMult > 0.0 Then
-            mult = (XbarItems(LabelIndex).Rprilimits.Upper - _chartParams.rcenter(XbarItems(LabelIndex).Segment)) / _chartParams.PrimaryMult
+            mult = (XbarItems(LabelIndex).Rprilimits.Upper - _chartParams.rcenter(Math.Abs(XbarItems(LabelIndex).Segment))) / _chartParams.PrimaryMult
           Else
             mult = 0.0
           End If
 
-          highLoc = SpecialFunctions.Add(_chartParams.rcenter(XbarItems(LabelIndex).Segment) + mult * segval, 0.0)
-          lowLoc = SpecialFunctions.Add(_chartParams.rcenter(XbarItems(LabelIndex).Segment) + mult * -segval, 0.0)
+          highLoc = SpecialFunctions.Add(_chartParams.rcenter(Math.Abs(XbarItems(LabelIndex).Segment)) + mult * segval, 0.0)
+          lowLoc = SpecialFunctions.Add(_chartParams.rcenter(Math.Abs(XbarItems(LabelIndex).Segment)) + mult * -segval, 0.0)
           ChartPresets.AddDataPoint(LabelIndex, lowLoc, highLoc, qcdatalines(x).Groups(1))
           x = CType(x + 1, ChartPresets.PlotLineIndex)
         Next
 
-        ChartPresets.AddDataPoint(LabelIndex, _chartParams.rcenter(XbarItems(LabelIndex).Segment), qcdatalines(2).Groups(1))
+        ChartPresets.AddDataPoint(LabelIndex, _chartParams.rcenter(Math.Abs(XbarItems(LabelIndex).Segment)), qcdatalines(2).Groups(1))
       Next
 
       Select Case _chartParams.CalcRows.Method
@@ -236,8 +236,8 @@ Partial Friend NotInheritable Class ChartParameters
       Dim yrowsp(2) As Double
       ' The trend line starts at FirstSeg, so it begins at the first plotted point when item 1 is
       ' skipped.
-      yrowsp(1) = _chartParams.arbar(XbarItems(FirstSeg).Segment) + _chartParams.brbar(XbarItems(FirstSeg).Segment) * PageNumber
-      yrowsp(2) = _chartParams.arbar(XbarItems(_chartParams.obscount).Segment) + _chartParams.brbar(XbarItems(_chartParams.obscount).Segment) * ColorIndex
+      yrowsp(1) = _chartParams.arbar(Math.Abs(XbarItems(FirstSeg).Segment)) + _chartParams.brbar(Math.Abs(XbarItems(FirstSeg).Segment)) * PageNumber
+      yrowsp(2) = _chartParams.arbar(Math.Abs(XbarItems(_chartParams.obscount).Segment)) + _chartParams.brbar(Math.Abs(XbarItems(_chartParams.obscount).Segment)) * ColorIndex
       ChartPresets.AddDataPoint(FirstSeg, yrowsp(1), qcdatalines(3).Groups(1))
       ChartPresets.AddDataPoint(_chartParams.obscount, yrowsp(2), qcdatalines(3).Groups(1))
 
