@@ -285,7 +285,7 @@ Partial Friend NotInheritable Class ChartCalculator2
                         End If
 
                         If _pageIndex > .MaxCount Then .MaxCount = _pageIndex
-                        If _pageIndex > _pointIndices(_chartIndex) Then _pointIndices(_chartIndex) = _pageIndex
+                        If _chartIndex > 0 AndAlso _pageIndex > _pointIndices(_chartIndex) Then _pointIndices(_chartIndex) = _pageIndex
                         If _chartIndex > 0 Then _cellCounts(_chartIndex) = _cellCounts(_chartIndex) + 1
 
                         ' SD needs at least two values. Single-value subgroups go to the
@@ -319,8 +319,8 @@ Partial Friend NotInheritable Class ChartCalculator2
 
                             If _chartPoints(_subgroupIndex).SD > 0 Then
                                 _chartPoints(_subgroupIndex).SD = Math.Sqrt(_chartPoints(_subgroupIndex).SD / (_pageIndex - 1))
-                                _zValues(_chartIndex) += _chartPoints(_subgroupIndex).SD * _chartPoints(_subgroupIndex).SD * (_pageIndex - 1)
-                                _weightsVector(_chartIndex) += _pageIndex - 1
+                                If _chartIndex > 0 Then _zValues(_chartIndex) += _chartPoints(_subgroupIndex).SD * _chartPoints(_subgroupIndex).SD * (_pageIndex - 1)
+                                If _chartIndex > 0 Then _weightsVector(_chartIndex) += _pageIndex - 1
 
                                 SpecialFunctions.AdjustLimit(_chartPoints(_subgroupIndex).SD, _confidenceLevel, _varianceRatio)
                                 If _chartIndex > 0 Then _rulerValues(_chartIndex) += _chartPoints(_subgroupIndex).SD
@@ -477,7 +477,7 @@ Partial Friend NotInheritable Class ChartCalculator2
 
                                 If _pageIndex > 0 And _chartIndex > 0 Then If _pageIndex < .mincount(_chartIndex) Then .mincount(_chartIndex) = _pageIndex
                                 If _pageIndex > .MaxCount Then .MaxCount = _pageIndex
-                                If _pageIndex > _pointIndices(_chartIndex) Then _pointIndices(_chartIndex) = _pageIndex 'max within segment.
+                                If _chartIndex > 0 AndAlso _pageIndex > _pointIndices(_chartIndex) Then _pointIndices(_chartIndex) = _pageIndex 'max within segment.
                                 If _chartIndex > 0 Then _cellCounts(_chartIndex) = _cellCounts(_chartIndex) + 1
 
                                 If _pageIndex > 1 Then
@@ -506,8 +506,8 @@ Partial Friend NotInheritable Class ChartCalculator2
 
                                     If _chartPoints(_subgroupIndex).SD > 0 Then
                                         _chartPoints(_subgroupIndex).SD = Math.Sqrt(_chartPoints(_subgroupIndex).SD / (_pageIndex - 1))
-                                        _zValues(_chartIndex) += _chartPoints(_subgroupIndex).SD * _chartPoints(_subgroupIndex).SD * (_pageIndex - 1)
-                                        _weightsVector(_chartIndex) += _pageIndex - 1
+                                        If _chartIndex > 0 Then _zValues(_chartIndex) += _chartPoints(_subgroupIndex).SD * _chartPoints(_subgroupIndex).SD * (_pageIndex - 1)
+                                        If _chartIndex > 0 Then _weightsVector(_chartIndex) += _pageIndex - 1
 
                                         SpecialFunctions.AdjustLimit(_chartPoints(_subgroupIndex).SD, _confidenceLevel, _varianceRatio)
                                         If _chartIndex > 0 Then _rulerValues(_chartIndex) += _chartPoints(_subgroupIndex).SD
@@ -661,7 +661,7 @@ Partial Friend NotInheritable Class ChartCalculator2
                         _correlationMatrix(_chartIndex, 1) = _tolerance
                         _transformMatrix(_chartIndex, 3) = 0
                         _transformMatrix(_chartIndex, 2) = 0
-                        If _binEdges(_chartIndex) > 0 Then
+                        If _binEdges(_chartIndex) > 1 Then
                             _binCenters(_chartIndex) = _binCenters(_chartIndex) / _binEdges(_chartIndex)
                             ' Sample variance from the running sums is (sum of squares - n *
                             ' mean^2) / (n - 1). For 2, 4, 6 that is (56 - 48) / 2 = 4, so the SD
