@@ -176,6 +176,41 @@ Public Class KaplanMeierTests
     End Sub
 
     <Fact>
+    Public Sub CensoredRegressionLeavesOutAnIntervalRowWithNoIntervalColumn()
+        ' The data of the test above and a sixth row, time 6 at x = 6, with the interval status
+        ' (code 3) while no interval column is given: that row is left out, so the fit is the
+        ' one above.
+        ProcedureRun.TypeColumns({1, 2, 3, 4, 5, 6}, {1, 1, 2, 1, 1, 3}, {3, 1, 2, 5, 4, 6})
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(340)
+        panel.PanelObjects(1).V(0) = "1"
+        panel.PanelObjects(3).V(0) = "2"
+        panel.PanelObjects(4).V(0) = "3"
+        For Each slot As Integer In {5, 10, 15, 155, 158}
+            panel.PanelObjects(slot).V(0) = ""
+        Next
+        panel.PanelObjects(156).V(0) = "1"
+        panel.PanelObjects(157).V(0) = "2"
+        panel.PanelObjects(159).V(0) = "3"
+        panel.PanelObjects(152).V(0) = "1"
+        panel.PanelObjects(8).V(0) = "0.05"
+        panel.PanelObjects(12).V(0) = "100"
+        panel.PanelObjects(13).V(0) = "0.000001"
+        For Each section As Integer In {59, 60, 61, 62, 66}
+            panel.PanelObjects(section).V(0) = 1
+        Next
+
+        Dim procId As Integer = 103
+        Dim newProc As New CensorSummaryReport
+        newProc.LoadSettings(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("1.074153", report)
+        Assert.Contains("0.07445632", report)
+        Assert.Contains("-5.575663", report)
+    End Sub
+
+    <Fact>
     Public Sub EventTimesAreTheDaysFromStartToEnd()
         ' Start days 1 to 5 and end days 3, 5, 4, 9, 6: the times are 2, 3, 1, 5 and 1 days.
         ProcedureRun.TypeColumns({1, 2, 3, 4, 5}, {3, 5, 4, 9, 6})
