@@ -1040,7 +1040,7 @@ Partial Module CurveModels
             Case = 37
               If SPIT.ScatterParms.RadiusVar > 0 Then
                 If (SPT.PD.ZMax - SPT.PD.ZMin) = 0 Then
-                  SPT.PD.ZMax = 0 : SPT.PD.ZMin = 100
+                  ScaleMax = 0 : ScaleMin = 100
                 Else
                   ' Z is mapped linearly from the ZMin to ZMax range onto RadiusPctMin to
                   ' RadiusPctMax. With Z from 0 to 10 and percentages 20 to 100, ScaleMax is 8 and
