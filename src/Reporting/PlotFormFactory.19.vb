@@ -1577,8 +1577,8 @@ Namespace Reporting
                             Case 37
                                 If SPIn.ScatterParms.RadiusVar > 0 Then
                                     If PL.PD.ZMax - PL.PD.ZMin = 0.0 Then
-                                        PL.PD.ZMax = 0.0
-                                        PL.PD.ZMin = 100.0
+                                        PctStep = 0.0
+                                        PctInt = 100.0
                                     Else
                                         PctStep = (PL.Symbols.RadiusPctMax - PL.Symbols.RadiusPctMin) / (PL.PD.ZMax - PL.PD.ZMin)
                                         PctInt = PL.Symbols.RadiusPctMin - PctStep * PL.PD.ZMin
