@@ -1307,8 +1307,8 @@ Partial Module PlotLayout
                             ' -------------------
                             If BAIn.SpInParms.RadiusVar > 0 Then
                                 If BA.PD.ZMax - BA.PD.ZMin = 0.0# Then
-                                    BA.PD.ZMax = 0.0#
-                                    BA.PD.ZMin = 100.0#
+                                    SlHO = 0.0#
+                                    IntHO = 100.0#
                                 Else
                                     ' Linear map from Z to symbol size in percent. With
                                     ' RadiusPctMin 50, RadiusPctMax 150, ZMin 10 and ZMax 30, SlHO
