@@ -986,7 +986,7 @@ Namespace Reporting
                             Case 37 'Bubbles
                                 If plotIn.SPL.RadiusVar > 0 Then
                                     If plot.PlotData.ZMax - plot.PlotData.ZMin = 0.0 Then
-                                        plot.PlotData.ZMax = 0.0 : plot.PlotData.ZMin = 100.0
+                                        radiusSlope = 0.0 : radiusIntercept = 100.0
                                     Else
                                         ' Z maps linearly to a radius percentage. With
                                         ' RadiusPctMin 50, RadiusPctMax 150 and Z from 10 to 30,
