@@ -483,7 +483,7 @@ Partial Module KMPlotFileModule
             End Select
         End If
 
-        pl = d.Axis(0).Label.LayType
+        pl = d.Axis(1).Label.LayType
         If d.Axis(1).Label.Rotation(pl) = 3 Then
             ChartRenderer2.MeasureTextLineRounded(d.Axis(1).Label, vertW1, vertH1, e)
             Select Case d.Axis(1).Label.HortAlign(pl)
