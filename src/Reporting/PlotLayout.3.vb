@@ -554,7 +554,7 @@ Partial Module PlotLayout
             Dim LiLayType As Integer
             Dim label_width As Integer
             Dim label_height As Integer
-            LiLayType = d.Axis(0).Label.LayType
+            LiLayType = d.Axis(1).Label.LayType
             If d.Axis(1).Label.Rotation(LiLayType) = 3 Then
                 ChartRenderer2.MeasureTextLineRounded(d.Axis(1).Label, label_width, label_height, e)
                 Select Case d.Axis(1).Label.HortAlign(LiLayType)
