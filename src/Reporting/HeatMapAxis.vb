@@ -59,8 +59,9 @@ Module HeatMapAxis
                     plotType.LMax = plotType.X(plotType.NumSteps)
 
                 Case 1                                                  'use ranked data method
+                    plotType.X(0) = plotType.X0
                     For i = 1 To plotType.NumSteps
-                        proportion = CDbl(i) / CDbl(plotType.NumSteps - 1)
+                        proportion = CDbl(i) / CDbl(plotType.NumSteps)
                         plotType.X(i) = StatisticsCalc.InterpolatedValue(1, proportion, distinctCount, distinctValues, cumFreq)
                     Next i
 
