@@ -223,9 +223,10 @@ Friend Module DendrogramHelpers
                     For H = 1 To DD.NumSteps : DD.X(H) = DD.X(H - 1) + WX : Next H
                     DD.LMin = DD.Percentile0 : DD.X(DD.NumSteps) = DD.Percentile100 + WX / 10000000.0# : DD.LMax = DD.X(DD.NumSteps)
                 Case 1
-                    ' Edges follow the cumulative counts instead of equal widths; X(0) stays 0
-                    ' from the ReDim.
-                    For H = 1 To DD.NumSteps : WX = H / (DD.NumSteps - 1) : DD.X(H) = StatisticsCalc.InterpolatedValue(1, WX, IP1, XA, PV) : Next H
+                    ' Edges follow the cumulative counts instead of equal widths, from the smallest
+                    ' value at X(0).
+                    DD.X(0) = DD.Percentile0
+                    For H = 1 To DD.NumSteps : WX = H / DD.NumSteps : DD.X(H) = StatisticsCalc.InterpolatedValue(1, WX, IP1, XA, PV) : Next H
                     WX = (DD.Percentile100 - DD.Percentile0) / DD.NumSteps : DD.LMin = DD.Percentile0 : DD.LMax = DD.Percentile100
                 Case 2
                     ' LMax is the largest value, or 1 if that is not positive. LMin is the
