@@ -272,7 +272,7 @@ Using A2 As System.Drawing.Imaging.Metafile = PlotFormFactory.CreateMetafile(Ros
         PlotRenderer3.FillTemplateText(RosePlotOut.Legend.Label2, RosePlot.SPL)
 
         If bw.CancellationPending Then
-            Exit Sub
+            GoTo RestoreLabels
         End If
         'This will zero Max and Min so must be done before get meta
         PlotRenderer3.ComputeAxisRange(RosePlotOut.Axis(0))
@@ -313,7 +313,7 @@ Using A2 As System.Drawing.Imaging.Metafile = PlotFormFactory.CreateMetafile(Ros
         LegendLayout.FitLegendLayout(RosePlotOut.PlotData.DataWidth, RosePlotOut.PlotData.DataHeight, RosePlotOut.Legend)
 
         If bw.CancellationPending Then
-            Exit Sub
+            GoTo RestoreLabels
         End If
         ChartRenderer2.LayoutRosePlot(RosePlotOut, g)
 
@@ -357,7 +357,7 @@ Using A2 As System.Drawing.Imaging.Metafile = PlotFormFactory.CreateMetafile(Ros
         RosePlotOut.Axis(1).Slope = RosePlotOut.Meta.Slope(RosePlotOut.Meta.YAxisIndex)
 
         If bw.CancellationPending Then
-            Exit Sub
+            GoTo RestoreLabels
         End If
         AxisHelper.DrawAxis(-1, RosePlotOut.Axis(0), RosePlotOut.Meta, g)
         AxisHelper.DrawAxis(-1, RosePlotOut.Axis(1), RosePlotOut.Meta, g)
@@ -372,7 +372,7 @@ Using A2 As System.Drawing.Imaging.Metafile = PlotFormFactory.CreateMetafile(Ros
         For S = 0 To RosePlotOut.NumOrder
 
             If bw.CancellationPending Then
-                Exit Sub
+                GoTo RestoreLabels
             End If
             P = Nmbr(RosePlotOut.Order(S))
             Select Case P
@@ -474,6 +474,7 @@ End Using    'Dispose of the metafile
 
 ' Every text filled by FillTemplateText above is passed to RestoreTextLine after drawing, one for
 ' one.
+RestoreLabels:
 PlotRenderer3.RestoreTextLine(RosePlotOut.Axis(2).Label)
 PlotRenderer3.RestoreTextLine(RosePlotOut.Axis(3).Label)
 PlotRenderer3.RestoreTextLine(RosePlotOut.Axis(0).Label)
