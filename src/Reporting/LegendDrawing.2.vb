@@ -450,7 +450,7 @@ Namespace Reporting
                     PlotRenderer3.FillTemplateText(bp.Legend.Label2, inParms.SPL)
 
                     'Check for Cancellation
-                    If worker.CancellationPending Then Exit Sub
+                    If worker.CancellationPending Then GoTo RestoreLabels
 
                     PlotRenderer3.ComputeAxisRange(bp.Axis(bp.Meta.LoNum))
                     PlotRenderer3.ComputeAxisRange(bp.Axis(bp.Meta.HiNum))
@@ -528,7 +528,7 @@ Namespace Reporting
                     LegendLayout.FitLegendLayout(bp.PlotData.DataWidth, bp.PlotData.DataHeight, bp.Legend)
 
                     'Check for Cancellation
-                    If worker.CancellationPending Then Exit Sub
+                    If worker.CancellationPending Then GoTo RestoreLabels
 
                     LayoutAxesAndLegend(bp, gr)
 
@@ -566,7 +566,7 @@ Namespace Reporting
                     bp.Axis(bp.Meta.HiNum).Slope = bp.Meta.Slope(yIndex)
 
                     'Check for Cancellation
-                    If worker.CancellationPending Then Exit Sub
+                    If worker.CancellationPending Then GoTo RestoreLabels
 
 
                     AxisHelper.SAD_ColorSpecificationOrder(-1, bp.Axis(bp.Meta.LoVert), bp.Meta, gr)
@@ -586,7 +586,7 @@ Namespace Reporting
                     For orderIdx = 0 To bp.NumOrderDisplayed
 
                         'Check for Cancellation
-                        If worker.CancellationPending Then Exit Sub
+                        If worker.CancellationPending Then GoTo RestoreLabels
 
 
                         Select Case bp.SubOrder(orderIdx)
@@ -765,6 +765,7 @@ Namespace Reporting
 
             ' These calls revert the templates filled above. They run after both Using blocks, so
             ' the metafile is already closed when the labels change back.
+RestoreLabels:
             PlotRenderer3.RestoreTextLine(bp.Axis(bp.Meta.HighGroup).Label)
             PlotRenderer3.RestoreTextLine(bp.Axis(bp.Meta.LowGroup).Label)
             PlotRenderer3.RestoreTextLine(bp.Axis(bp.Meta.LoNum).Label)
