@@ -392,7 +392,7 @@ Namespace Reporting
 					PlotRenderer3.FillTemplateText(Gr.Legend.Label, Dat.SPL)
 					PlotRenderer3.FillTemplateText(Gr.Legend.Label2, Dat.SPL)
 
-					If BroadcastWorker.CancellationPending Then Exit Sub
+					If BroadcastWorker.CancellationPending Then GoTo RestoreLabels
 
 					PlotRenderer3.ComputeAxisRange(Gr.Axis(Gr.Meta.LoNum))
 					PlotRenderer3.ComputeAxisRange(Gr.Axis(Gr.Meta.HiNum))
@@ -461,7 +461,7 @@ Namespace Reporting
 
 					LegendLayout.FitLegendLayout(Gr.PD.DataWidth, Gr.PD.DataHeight, Gr.Legend)
 
-					If BroadcastWorker.CancellationPending Then Exit Sub
+					If BroadcastWorker.CancellationPending Then GoTo RestoreLabels
 
 					' ArrangeLayout sets RightEdge, Bottom, AxisLoc and iExtend, so every fill and
 					' position below has to come after it.
@@ -489,7 +489,7 @@ Namespace Reporting
 					Gr.Axis(Gr.Meta.LoNum).Intercept = Gr.Meta.Intercept(iY) : Gr.Axis(Gr.Meta.LoNum).Slope = Gr.Meta.Slope(iY)
 					Gr.Axis(Gr.Meta.HiNum).Intercept = Gr.Meta.Intercept(iY) : Gr.Axis(Gr.Meta.HiNum).Slope = Gr.Meta.Slope(iY)
 
-					If BroadcastWorker.CancellationPending Then Exit Sub
+					If BroadcastWorker.CancellationPending Then GoTo RestoreLabels
 
 					AxisHelper.DefineTickLabels(-1, Gr.Axis(Gr.Meta.LoVert), Gr.Meta, Gph)
 					AxisHelper.DefineTickLabels(-1, Gr.Axis(Gr.Meta.HiVert), Gr.Meta, Gph)
@@ -509,7 +509,7 @@ Namespace Reporting
 					' over earlier ones. The loop includes NumOrderDisplayed itself. Codes with no
 					' Case draw nothing. Cancellation is checked before each item.
 					For I = 0 To Gr.NumOrderDisplayed
-						If BroadcastWorker.CancellationPending Then Exit Sub
+						If BroadcastWorker.CancellationPending Then GoTo RestoreLabels
 						Select Case Gr.SubOrder(I)
 							Case 0
 								Call PlotRenderer3.DrawTextLineOffset(Gr.Meta.AxisLoc(Side0), Gr.Meta.AxisLoc(Side1), Gr.Meta.iPlot(Side0), Gr.Meta.iPlot(Side1), Gr.Meta.Title1(Side2), Side2, Gr.Labs.Title1(Side2), Gph)
@@ -676,6 +676,7 @@ Namespace Reporting
 			End Using
 
 			' These calls mirror the FillTemplateText calls above, one for one.
+RestoreLabels:
 			PlotRenderer3.RestoreTextLine(Gr.Axis(Gr.Meta.HighGroup).Label)
 			PlotRenderer3.RestoreTextLine(Gr.Axis(Gr.Meta.LowGroup).Label)
 			PlotRenderer3.RestoreTextLine(Gr.Axis(Gr.Meta.LoNum).Label)
