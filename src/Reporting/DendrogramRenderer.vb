@@ -941,7 +941,7 @@ Friend Module DendrogramRenderer
                 PlotRenderer3.FillTemplateText(Dendro.Legend.Label2, DenIn.SPL)
 
                 If BGWorker.CancellationPending Then
-                    Exit Sub
+                    GoTo RestoreLabels
                 End If
 
                 '   Set minimum value of log axis.
@@ -997,7 +997,7 @@ Friend Module DendrogramRenderer
                 DrawLegend(Position, Dendro, G)
                 LegendLayout.FitLegendLayout(Dendro.PlotData.DataWidth, Dendro.PlotData.DataHeight, Dendro.Legend)
                 If BGWorker.CancellationPending Then
-                    Exit Sub
+                    GoTo RestoreLabels
                 End If
 
                 ' Needs the legend size from the passes above. It sets AxisLoc, RightEdge and
@@ -1048,7 +1048,7 @@ Friend Module DendrogramRenderer
                 Dendro.Axis(Dendro.Meta.HiNum).Slope = Dendro.Meta.Slope(y)
 
                 If BGWorker.CancellationPending Then
-                    Exit Sub
+                    GoTo RestoreLabels
                 End If
                 AxisHelper.DrawAxisLayer(-1, Dendro.Axis(Dendro.Meta.LoVert), Dendro.Meta, G)
                 AxisHelper.DrawAxisLayer(-1, Dendro.Axis(Dendro.Meta.HiVert), Dendro.Meta, G)
@@ -1064,7 +1064,7 @@ Friend Module DendrogramRenderer
                 '
                 For i As Integer = 0 To Dendro.NumOrder
                     If BGWorker.CancellationPending Then
-                        Exit Sub
+                        GoTo RestoreLabels
                     End If
 
                     Select Case layvar(Dendro.Order(i))
@@ -1214,6 +1214,7 @@ Friend Module DendrogramRenderer
 
         '    Restore text lines
         '
+RestoreLabels:
         PlotRenderer3.RestoreTextLine(Dendro.Axis(Dendro.Meta.HighGroup).Label)
         PlotRenderer3.RestoreTextLine(Dendro.Axis(Dendro.Meta.LowGroup).Label)
         PlotRenderer3.RestoreTextLine(Dendro.Axis(Dendro.Meta.LoNum).Label)
