@@ -830,7 +830,7 @@ Partial Module CurveModels
         PlotRenderer3.FillTemplateText(SPT.Legend.Label2, SPIT.ScatterParms)
 
         If BackgroundW.CancellationPending = True Then
-          Exit Sub
+          GoTo RestoreLabels
         End If
 
 
@@ -895,7 +895,7 @@ Partial Module CurveModels
         Call LegendLayout.FitLegendLayout(SPT.PD.DataWidth, SPT.PD.DataHeight, SPT.Legend)
 
         If BackgroundW.CancellationPending = True Then
-          Exit Sub
+          GoTo RestoreLabels
         End If
 
         ' Layout sets AxisLoc, iExtend, RightEdge and Bottom, which everything below relies on.
@@ -933,7 +933,7 @@ Partial Module CurveModels
         SPT.Axis(1).Slope = SPT.Meta.Slope(SPT.Meta.YAxisIndex)
 
         If BackgroundW.CancellationPending = True Then
-          Exit Sub
+          GoTo RestoreLabels
         End If
 
         Call AxisHelper.DrawAxisPart(-1, SPT.Axis(0), SPT.Meta, Graph)
@@ -948,7 +948,7 @@ Partial Module CurveModels
         ' before each entry.
         For JJ = 0 To SPT.NumPaintListBoxOrder
           If BackgroundW.CancellationPending = True Then
-            Exit Sub
+            GoTo RestoreLabels
           End If
 
           Temp_Int = PLAO(SPT.PaintListBoxOrder(JJ))
@@ -1169,7 +1169,7 @@ Partial Module CurveModels
                   End If
                 Next iGroup
                 If BackgroundW.CancellationPending = True Then
-                  Exit Sub
+                  GoTo RestoreLabels
                 End If
               End If
             Case = 35
@@ -1186,7 +1186,7 @@ Partial Module CurveModels
                   End If
                 Next iGroup
                 If BackgroundW.CancellationPending = True Then
-                  Exit Sub
+                  GoTo RestoreLabels
                 End If
               End If
             Case = 15
@@ -1201,7 +1201,7 @@ Partial Module CurveModels
                   End If
                 Next iGroup
                 If BackgroundW.CancellationPending = True Then
-                  Exit Sub
+                  GoTo RestoreLabels
                 End If
               End If
             Case = 38
@@ -1235,7 +1235,7 @@ Partial Module CurveModels
                     End With
                   End If
                 Next iGroup
-                If BackgroundW.CancellationPending = True Then Exit Sub
+                If BackgroundW.CancellationPending = True Then GoTo RestoreLabels
               End If
             Case = 18
               If SPT.LoessFill.Active <> 0 Then
@@ -1248,7 +1248,7 @@ Partial Module CurveModels
                   End If
                 Next iGroup
                 If BackgroundW.CancellationPending = True Then
-                  Exit Sub
+                  GoTo RestoreLabels
                 End If
               End If
             Case = 43
@@ -1262,7 +1262,7 @@ Partial Module CurveModels
                   End If
                 Next iGroup
                 If BackgroundW.CancellationPending = True Then
-                  Exit Sub
+                  GoTo RestoreLabels
                 End If
               End If
             Case = 20
@@ -1276,7 +1276,7 @@ Partial Module CurveModels
                   End If
                 Next iGroup
                 If BackgroundW.CancellationPending = True Then
-                  Exit Sub
+                  GoTo RestoreLabels
                 End If
               End If
             Case = 23
@@ -1290,7 +1290,7 @@ Partial Module CurveModels
                   End If
                 Next iGroup
                 If BackgroundW.CancellationPending = True Then
-                  Exit Sub
+                  GoTo RestoreLabels
                 End If
               End If
             Case = 11
@@ -1306,7 +1306,7 @@ Partial Module CurveModels
                   End If
                 Next iGroup
                 If BackgroundW.CancellationPending = True Then
-                  Exit Sub
+                  GoTo RestoreLabels
                 End If
               End If
             Case = 0
@@ -1334,8 +1334,9 @@ Partial Module CurveModels
       End Using
     End Using
 
-    ' These restore the labels filled before drawing. They are reached only when drawing runs
-    ' through without a cancellation exit.
+    ' These restore the labels filled before drawing. They are reached when drawing runs through
+    ' and after a cancellation.
+RestoreLabels:
     Call PlotRenderer3.RestoreTextLine(SPT.Axis(2).Label)
     Call PlotRenderer3.RestoreTextLine(SPT.Axis(3).Label)
     Call PlotRenderer3.RestoreTextLine(SPT.Axis(0).Label)
