@@ -316,7 +316,7 @@ Partial Module HistogramAxis
 				PlotRenderer3.FillTemplateText(Histo.Legend.Label2, SC.ScatterParms)
 
 				If W.CancellationPending Then
-					Exit Sub
+					GoTo RestoreLabels
 				End If
 
 				ForestPlotRenderer.MeasureAxisLabels(Histo.Axis(0), G, 0.0#)
@@ -339,7 +339,7 @@ Partial Module HistogramAxis
 				LegendLayout.FitLegendLayout(Histo.PlotDataSet.DataWidth, Histo.PlotDataSet.DataHeight, Histo.Legend)
 
 				If W.CancellationPending Then
-					Exit Sub
+					GoTo RestoreLabels
 				End If
 
 				LayoutPlotArea(Histo, G)
@@ -381,7 +381,7 @@ Partial Module HistogramAxis
 				Histo.Axis(1).Slope = Histo.Meta.Slope(Histo.Meta.YAxisIndex)
 
 				If W.CancellationPending Then
-					Exit Sub
+					GoTo RestoreLabels
 				End If
 
 				AxisHelper.DrawAxisElement(-1, Histo.Axis(0), Histo.Meta, G)
@@ -398,7 +398,7 @@ Partial Module HistogramAxis
 					' Cancellation is checked before each element, so a cancelled render leaves a
 					' partly drawn metafile, which the Using blocks still dispose of.
 					If W.CancellationPending Then
-						Exit Sub
+						GoTo RestoreLabels
 					End If
 					' look for an active line
 					Select Case Histo.Order(i)
@@ -585,6 +585,7 @@ Partial Module HistogramAxis
 		End Using
 
 		' Undo the template filling done before drawing, for the same texts in the same set.
+RestoreLabels:
 		PlotRenderer3.RestoreTextLine(Histo.Axis(2).Label)
 		PlotRenderer3.RestoreTextLine(Histo.Axis(3).Label)
 		PlotRenderer3.RestoreTextLine(Histo.Axis(0).Label)
