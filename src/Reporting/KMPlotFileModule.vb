@@ -349,7 +349,7 @@ Namespace Reporting
                         plot.AtRiskTable.TempPrefixStr.Text = plot.AtRiskTable.PrefixStr
                         PlotRenderer3.FillTemplateText(plot.AtRiskTable.TempPrefixStr, inData.SPL)
                     End If
-                    If worker.CancellationPending Then Exit Sub
+                    If worker.CancellationPending Then GoTo RestoreLabels
 
                     ' Axis ranges must be final before Meta copies them and before rescaling reads
                     ' Minimum, Maximum, DataMinNice and DataMaxNice.
@@ -447,7 +447,7 @@ Namespace Reporting
                     DrawLegendEntries(2, plot, gr)
                     LegendLayout.FitLegendLayout(plot.PD.DataWidth, plot.PD.DataHeight, plot.Legend)
 
-                    If worker.CancellationPending Then Exit Sub
+                    If worker.CancellationPending Then GoTo RestoreLabels
 
                     If plot.HasAtRiskTable Then
                         ' CInt(True) is -1, with every bit set, so this And leaves Active
@@ -547,7 +547,7 @@ Namespace Reporting
                         plot.AtRiskTable.Table.ShowLegend = 0
                     End If
 
-                    If worker.CancellationPending Then Exit Sub
+                    If worker.CancellationPending Then GoTo RestoreLabels
 
                     ' Layout runs only after the legend and the at-risk table have been fitted.
                     ComputePlotLayout(plot, gr)
@@ -584,7 +584,7 @@ Namespace Reporting
                     plot.Axis(1).Intercept = plot.Meta.Intercept(plot.Meta.YAxisIndex)
                     plot.Axis(1).Slope = plot.Meta.Slope(plot.Meta.YAxisIndex)
 
-                    If worker.CancellationPending Then Exit Sub
+                    If worker.CancellationPending Then GoTo RestoreLabels
 
                     ' Every axis, and the table axis when shown, gets the -1 pass before the
                     ' ordered drawing below.
@@ -600,7 +600,7 @@ Namespace Reporting
                     ' inclusive, so later ones paint over earlier ones. Cancellation is checked
                     ' before each element.
                     For orderIndex = 0 To plot.NumOrderDisplayed
-                        If worker.CancellationPending Then Exit Sub
+                        If worker.CancellationPending Then GoTo RestoreLabels
                         Dim subType As Integer = plot.SubOrder(orderIndex)
                         Select Case subType
 
@@ -767,6 +767,7 @@ Namespace Reporting
 
             ' Each restore undoes a FillTemplateText call made before drawing, so the stored
             ' templates survive for the next render.
+RestoreLabels:
             PlotRenderer3.RestoreTextLine(plot.Axis(2).Label)
             PlotRenderer3.RestoreTextLine(plot.Axis(3).Label)
             PlotRenderer3.RestoreTextLine(plot.Axis(0).Label)
