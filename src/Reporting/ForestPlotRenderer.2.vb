@@ -432,7 +432,7 @@ Partial Module ForestPlotRenderer
                 PlotRenderer3.FillTemplateText(plot.Legend.Label, plotIn.SPL)
                 PlotRenderer3.FillTemplateText(plot.Legend.Label2, plotIn.SPL)
 
-                If worker.CancellationPending Then Exit Sub
+                If worker.CancellationPending Then GoTo RestoreLabels
 
                 If ((plot.BarExtendLine.Active = 1) And (plot.BarS.Stack = 0)) Then
                     PlotFormFactory.FillExtraLinesSingle(plot.NumExtensionLines, plot.ExtensionLines, plot.ExtensionLineAddEnds, plot.BarExtendLine)
@@ -469,7 +469,7 @@ Partial Module ForestPlotRenderer
                 ReDim plot.Legend.Entry(plot.Legend.NumEntries + 10)
                 DrawLegend(2, plot, gr)
                 LegendLayout.FitLegendLayout(plot.PlotData.DataWidth, plot.PlotData.DataHeight, plot.Legend)
-                If worker.CancellationPending Then Exit Sub
+                If worker.CancellationPending Then GoTo RestoreLabels
 
                 ' The AxisLoc, iExtend, RightEdge and Bottom values used below are read only after
                 ' this call.
@@ -512,7 +512,7 @@ Partial Module ForestPlotRenderer
                 plot.Axis(plot.Meta.HiNum).Intercept = plot.Meta.Intercept(yIndex)
                 plot.Axis(plot.Meta.HiNum).Slope = plot.Meta.Slope(yIndex)
 
-                If worker.CancellationPending Then Exit Sub
+                If worker.CancellationPending Then GoTo RestoreLabels
 
                 '---------------------------------------------------------------------------------------
                 '     Draw axis, extra lines, labels, ticks ..., draw order dependent
@@ -543,7 +543,7 @@ Partial Module ForestPlotRenderer
                 For orderIndex = 0 To plot.NumOrder
                     ' Cancellation is checked before each object, so a cancelled job can stop
                     ' partway through drawing.
-                    If worker.CancellationPending Then Exit Sub
+                    If worker.CancellationPending Then GoTo RestoreLabels
                     objectCode = objectIndex(plot.Order(orderIndex))
                     Select Case objectCode
                         Case 0
@@ -736,8 +736,9 @@ Partial Module ForestPlotRenderer
             End If
         End Try
         ' These calls undo the FillTemplateText substitutions, so the templates stay reusable.
-        ' They run only when drawing finishes; an early return from cancellation or from a missing
-        ' metafile skips them.
+        ' They run when drawing finishes or is cancelled; an early return from a missing metafile
+        ' skips them.
+RestoreLabels:
         PlotRenderer3.RestoreTextLine(plot.Axis(plot.Meta.HighGroup).Label)
         PlotRenderer3.RestoreTextLine(plot.Axis(plot.Meta.LowGroup).Label)
         PlotRenderer3.RestoreTextLine(plot.Axis(plot.Meta.LoNum).Label)
