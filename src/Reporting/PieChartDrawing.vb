@@ -1456,7 +1456,7 @@ Module PieChartDrawing
                 PlotRenderer3.FillTemplateText(pd.Legend.Label2, pie.SpInParms)
 
                 'Return to calling program if user requested a cancel
-                If bgWork.CancellationPending Then Exit Sub
+                If bgWork.CancellationPending Then GoTo RestoreLabels
 
                 ' Axis ranges have to be computed before pd.Meta Min and Max copy them below.
                 PlotRenderer3.ComputeAxisRange(pd.Axis(0))
@@ -1504,7 +1504,7 @@ Module PieChartDrawing
                 LegendLayout.FitLegendLayout(pd.PlotData.DataWidth, pd.PlotData.DataHeight, pd.Legend)
 
                 'Return to calling program if user requested a cancel
-                If bgWork.CancellationPending Then Exit Sub
+                If bgWork.CancellationPending Then GoTo RestoreLabels
 
                 'Add Background Colors
                 ChartRenderer2.LayoutPieChart(pd, cg)
@@ -1545,7 +1545,7 @@ Module PieChartDrawing
                 pd.Axis(1).Slope = pd.Meta.Slope(pd.Meta.YAxisIndex)
 
                 'Return to calling program if user requested a cancel
-                If bgWork.CancellationPending Then Exit Sub
+                If bgWork.CancellationPending Then GoTo RestoreLabels
 
                 'Draw Axes
                 AxisHelper.DrawAxis(-1, pd.Axis(0), pd.Meta, cg)
@@ -1562,7 +1562,7 @@ Module PieChartDrawing
                 For j2 As Integer = 0 To pd.NumOrder
 
                     'Check if user canceled the process.  If so, gracefully terminate thread.
-                    If bgWork.CancellationPending Then Exit Sub
+                    If bgWork.CancellationPending Then GoTo RestoreLabels
 
                     'Draw item
                     Select Case do_item(pd.Order(j2))
@@ -1618,6 +1618,7 @@ Module PieChartDrawing
         End Using
 
         'Clear axis labels
+RestoreLabels:
         PlotRenderer3.RestoreTextLine(pd.Axis(2).Label)
         PlotRenderer3.RestoreTextLine(pd.Axis(3).Label)
         PlotRenderer3.RestoreTextLine(pd.Axis(0).Label)
