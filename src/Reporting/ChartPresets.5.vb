@@ -252,7 +252,7 @@ Namespace Reporting
             mY = (oh1 - ol1) / (nh1 - nl1)
 
             'don't apply the transformation if the original and new are the same
-            If mX <> 1 Or mY <> 1 Then
+            If mX <> 1 Or mY <> 1 Or ol0 <> nl0 Or ol1 <> nl1 Then
 
                 For i As Integer = 0 To PL.MaxDataIndex
                     If PL.ActiveLines.Contains(i) Then
