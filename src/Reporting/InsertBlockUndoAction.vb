@@ -326,6 +326,7 @@ Namespace Reporting
                     SheetFileHelpers.PasteTextToRange(AppHost.ActiveDataFactory.GetActiveForm().Sheet, _originalRange, _sheetText, True)
                 End If
             Else
+                AppHost.ActiveDataFactory.GetActiveForm()._autoRecalcFlag = False
                 Return False
             End If
             With _insertRange
@@ -341,6 +342,7 @@ Namespace Reporting
                         SheetFileHelpers.PasteTextToRange(AppHost.ActiveDataFactory.GetActiveForm().PreviewSheet, _previewRange, _previewText, True)
                     End If
                 Else
+                    AppHost.ActiveDataFactory.GetActiveForm()._autoRecalcFlag = False
                     Return False
                 End If
             End If
@@ -350,6 +352,7 @@ Namespace Reporting
                         SheetFileHelpers.PasteTextToRange(AppHost.ActiveDataFactory.GetActiveForm().PreviewSheet, _infoRange, _infoText, True)
                     End If
                 Else
+                    AppHost.ActiveDataFactory.GetActiveForm()._autoRecalcFlag = False
                     Return False
                 End If
             End If
