@@ -300,6 +300,7 @@ Namespace Reporting
                   activeForm.PreviewSheet = sheet
                End If
             Else
+               AppHost.ActiveDataFactory.GetActiveForm()._autoRecalcFlag = False
                Return False
             End If
          End If
@@ -318,6 +319,7 @@ Namespace Reporting
                activeForm.Sheet = sheet
             End If
          Else
+            AppHost.ActiveDataFactory.GetActiveForm()._autoRecalcFlag = False
             Return False
          End If
 
@@ -337,6 +339,7 @@ Namespace Reporting
                   activeForm.PreviewSheet = sheet
                End If
             Else
+               AppHost.ActiveDataFactory.GetActiveForm()._autoRecalcFlag = False
                Return False
             End If
          End If
@@ -349,6 +352,7 @@ Namespace Reporting
                   activeForm.PreviewSheet = sheet
                End If
             Else
+               AppHost.ActiveDataFactory.GetActiveForm()._autoRecalcFlag = False
                Return False
             End If
          End If
