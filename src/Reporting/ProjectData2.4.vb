@@ -514,7 +514,7 @@ Partial Friend NotInheritable Class ProjectData2
 					_massMatrix(_chartColumn, 1) = _scaleValue
 					_flexibilityMatrix(_chartColumn, 3) = 0.0#
 					_flexibilityMatrix(_chartColumn, 2) = 0.0#
-					If _sampleValues(_chartColumn) > 0.0# Then
+					If _sampleValues(_chartColumn) > 1.0# Then
 						_sampleLimits(_chartColumn) = _sampleLimits(_chartColumn) / _sampleValues(_chartColumn)
 						' This is the sample variance from the sums: (sum of x squared minus n
 						' times mean squared) / (n-1). A small negative result from rounding is
