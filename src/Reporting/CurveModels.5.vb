@@ -980,7 +980,7 @@ Partial Module CurveModels
               S_On = False
               If SPT.Axis(3).TickMajor.Active <> 0 Then S_On = True
               If SPT.Axis(3).TickMinor.Active <> 0 Then S_On = True
-              Call AxisHelper.DrawAxisPart(6, SPT.Axis(3), SPT.Meta, Graph)
+              If S_On Then Call AxisHelper.DrawAxisPart(6, SPT.Axis(3), SPT.Meta, Graph)
             Case = 2
               S_On = False
               If SPT.Axis(2).GridMajor.Active <> 0 Then S_On = True
