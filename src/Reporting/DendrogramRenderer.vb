@@ -1153,7 +1153,7 @@ Friend Module DendrogramRenderer
                             NoTickLab = False
                             If Dendro.Axis(Dendro.Meta.LoHort).TickMajor.Active Then NoTickLab = True
                             If Dendro.Axis(Dendro.Meta.LoHort).TickMinor.Active Then NoTickLab = True
-                            AxisHelper.DrawAxisLayer(6, Dendro.Axis(Dendro.Meta.LoHort), Dendro.Meta, G)
+                            If NoTickLab Then AxisHelper.DrawAxisLayer(6, Dendro.Axis(Dendro.Meta.LoHort), Dendro.Meta, G)
 
                         Case 7
                             If Dendro.Axis(Dendro.Meta.LoVert).Line.Active = 1 Then AxisHelper.DrawAxisLayer(7, Dendro.Axis(Dendro.Meta.LoVert), Dendro.Meta, G)
