@@ -659,7 +659,9 @@ Partial Module ForestPlotRenderer
                                 ticksH = True
                             End If
 
-                            AxisHelper.DrawAxisElement(6, plot.Axis(plot.Meta.LoHort), plot.Meta, gr)
+                            If ticksH Then
+                                AxisHelper.DrawAxisElement(6, plot.Axis(plot.Meta.LoHort), plot.Meta, gr)
+                            End If
                         Case 7
                             If plot.Axis(plot.Meta.LoVert).Line.Active = 1 Then
                                 AxisHelper.DrawAxisElement(7, plot.Axis(plot.Meta.LoVert), plot.Meta, gr)
