@@ -445,7 +445,7 @@ Partial Module HistogramAxis
 							DoDraw = False
 							If Histo.Axis(3).TickMajor.Active Then DoDraw = True
 							If Histo.Axis(3).TickMinor.Active Then DoDraw = True
-							AxisHelper.DrawAxisElement(6, Histo.Axis(3), Histo.Meta, G)
+							If DoDraw Then AxisHelper.DrawAxisElement(6, Histo.Axis(3), Histo.Meta, G)
 
 						Case 2
 							'do axis grids; either just the main grids or
