@@ -628,7 +628,7 @@ Namespace Reporting
                                 Show = False
                                 If plot.Axis(3).TickMajor.Active <> 0 Then Show = True
                                 If plot.Axis(3).TickMinor.Active <> 0 Then Show = True
-                                AxisHelper.DrawAxisPart(6, plot.Axis(3), plot.Meta, gr)
+                                If Show Then AxisHelper.DrawAxisPart(6, plot.Axis(3), plot.Meta, gr)
 
                             Case 2
                                 Dim Show As Boolean
