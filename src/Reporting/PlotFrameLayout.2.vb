@@ -932,7 +932,9 @@ Partial Module PlotFrameLayout
 								showTicks = True
 							End If
 
-							AxisHelper.DrawAxisElement(6, plot.Axis(3), plot.Meta, gr)
+							If showTicks Then
+								AxisHelper.DrawAxisElement(6, plot.Axis(3), plot.Meta, gr)
+							End If
 
 						Case 2
 							Dim showGrid As Boolean = False
