@@ -836,7 +836,7 @@ Partial Friend NotInheritable Class ControlChartBuilder3
 
          ' Fixed sigma is 0 when _precisionDigits is 0, and one value for all segments when
          ' StageType is 0. Otherwise each segment has its own value, and later segments reuse the
-         ' _upperBounds(_sortMode) entry.
+         ' _upperBounds(_sortOrder) entry.
          If ((_dimensionCount = 1)) Then
 
             'depending on the option of how the sigma is computed
@@ -850,7 +850,7 @@ Partial Friend NotInheritable Class ControlChartBuilder3
                _plotGrid(_segmentIndex, 0) = _upperBounds(_segmentIndex)
             Else
 
-               _plotGrid(_segmentIndex, 0) = _upperBounds(_sortMode)
+               _plotGrid(_segmentIndex, 0) = _upperBounds(_sortOrder)
             End If
 
          End If
@@ -897,7 +897,9 @@ Partial Friend NotInheritable Class ControlChartBuilder3
 
          _plotGrid(_segmentIndex, 3) = _hatMatrix(_segmentIndex, 3) / _c3Constant
 
-         _plotGrid(_segmentIndex, 1) = _hatMatrix(_segmentIndex, 1)
+         If ((_chartParams.MaxCount > 1)) Then
+            _plotGrid(_segmentIndex, 1) = _hatMatrix(_segmentIndex, 1)
+         End If
 
          For _rawIndex = 1 To 3
             _scaleFactors(_segmentIndex, _rawIndex) = _plotGrid(_segmentIndex, _rawIndex)
