@@ -553,7 +553,7 @@ Partial Friend NotInheritable Class ProjectData2
 					If _chartColumn <= _flagB Then
 						_dampingMatrix(_chartColumn, 0) = _elementValues(_chartColumn)
 					Else
-						_dampingMatrix(_chartColumn, 0) = _elementValues(_flagA)
+						_dampingMatrix(_chartColumn, 0) = _elementValues(_flagB)
 					End If
 				End If
 			End If
@@ -587,7 +587,9 @@ Partial Friend NotInheritable Class ProjectData2
 			' 1 already hold sigma values.
 			_dampingMatrix(_chartColumn, 2) = _massMatrix(_chartColumn, 2) / _spanBase
 			_dampingMatrix(_chartColumn, 3) = _flexibilityMatrix(_chartColumn, 3) / _baseThickness
-			_dampingMatrix(_chartColumn, 1) = _flexibilityMatrix(_chartColumn, 1)
+			If _parameters.MaxCount > 1 Then
+				_dampingMatrix(_chartColumn, 1) = _flexibilityMatrix(_chartColumn, 1)
+			End If
 
 			For _heCount = 1 To 3
 				_bandMatrix(_chartColumn, _heCount) = _dampingMatrix(_chartColumn, _heCount)
