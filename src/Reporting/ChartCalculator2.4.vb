@@ -711,7 +711,7 @@ Partial Friend NotInheritable Class ChartCalculator2
                             If _chartIndex <= _replicateCount Then
                                 _gridWeights(_chartIndex, 0) = _subgroupRanges(_chartIndex)
                             Else
-                                _gridWeights(_chartIndex, 0) = _subgroupRanges(_trialCount)
+                                _gridWeights(_chartIndex, 0) = _subgroupRanges(_replicateCount)
                             End If
                         End If
                     End If
@@ -755,7 +755,9 @@ Partial Friend NotInheritable Class ChartCalculator2
                 ' Column 1 is already a sigma.
                 _gridWeights(_chartIndex, 2) = _correlationMatrix(_chartIndex, 2) / _centerLine
                 _gridWeights(_chartIndex, 3) = _transformMatrix(_chartIndex, 3) / _lowerSigmaBase
-                _gridWeights(_chartIndex, 1) = _transformMatrix(_chartIndex, 1)
+                If .MaxCount > 1 Then
+                    _gridWeights(_chartIndex, 1) = _transformMatrix(_chartIndex, 1)
+                End If
 
                 For _headerRowCount = 1 To 3
                     _centerLineValues(_chartIndex, _headerRowCount) = _gridWeights(_chartIndex, _headerRowCount)
