@@ -481,7 +481,7 @@ Partial Module PlotTypes
     'axis label max label height has extended the axis --> adjust vertical alignment
     With D.Axis(0)
       Dim t As Integer
-      t = .Label.LayType
+      t = D.Axis(1).Label.LayType
       If D.Axis(1).Label.Rotation(t) = 3 Then
         Dim LabHeight As Integer, l As Integer
         ChartRenderer2.MeasureTextLineRounded(D.Axis(1).Label, l, LabHeight, g)
