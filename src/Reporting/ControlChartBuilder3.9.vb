@@ -44,7 +44,7 @@ Partial Friend NotInheritable Class ControlChartBuilder3
                ChartPresets.AddDataPoint(_segmentIndex2, _segments(_segmentIndex2).MaLimits.Lower, _segments(_segmentIndex2).MaLimits.Upper, linedata(4).Groups(1))
             End If
             ' Centers
-            ChartPresets.AddDataPoint(_segmentIndex2, _chartParams.XCenter(_segments(_segmentIndex2).Segment), linedata(2).Groups(1))
+            ChartPresets.AddDataPoint(_segmentIndex2, _chartParams.XCenter(Math.Abs(_segments(_segmentIndex2).Segment)), linedata(2).Groups(1))
          Next _segmentIndex2
          ' Target, specs
          Dim yval() As Double
@@ -185,17 +185,17 @@ Partial Friend NotInheritable Class ControlChartBuilder3
             ' linedata(0 to 9).
             For mshift = 3 To 1 Step -1
                If _chartParams.PrimaryMult > 0 Then
-                  stddevline = (_segments(_segmentIndex2).Rprilimits.Upper - _chartParams.rcenter(_segments(_segmentIndex2).Segment)) / _chartParams.PrimaryMult
+                  stddevline = (_segments(_segmentIndex2).Rprilimits.Upper - _chartParams.rcenter(Math.Abs(_segments(_segmentIndex2).Segment))) / _chartParams.PrimaryMult
                Else
                   stddevline = 0
                End If
-               smuhold = SpecialFunctions.Roundit(_chartParams.rcenter(_segments(_segmentIndex2).Segment) + stddevline * mshift, 0)
-               smudhold = SpecialFunctions.Roundit(_chartParams.rcenter(_segments(_segmentIndex2).Segment) + stddevline * -mshift, 0)
+               smuhold = SpecialFunctions.Roundit(_chartParams.rcenter(Math.Abs(_segments(_segmentIndex2).Segment)) + stddevline * mshift, 0)
+               smudhold = SpecialFunctions.Roundit(_chartParams.rcenter(Math.Abs(_segments(_segmentIndex2).Segment)) + stddevline * -mshift, 0)
                ChartPresets.AddDataPoint(_segmentIndex2, smudhold, smuhold, linedata(lineIndex).Groups(1))
                lineIndex = CType(lineIndex + 1, ChartPresets.PlotLineIndex)
             Next mshift
             ' Pooled standard deviation
-            ChartPresets.AddDataPoint(_segmentIndex2, _chartParams.rcenter(_segments(_segmentIndex2).Segment), linedata(2).Groups(1))
+            ChartPresets.AddDataPoint(_segmentIndex2, _chartParams.rcenter(Math.Abs(_segments(_segmentIndex2).Segment)), linedata(2).Groups(1))
          Next _segmentIndex2
          ' Sets the row positions at which the trend line starts (_decimalPlaces) and ends
          ' (_convergenceCount). If Method is outside 0 to 5, both keep whatever values they held
@@ -227,8 +227,8 @@ Partial Friend NotInheritable Class ControlChartBuilder3
          ' The trend value is arbar + brbar * row. For example, arbar 2, brbar 0.5 and rows 1 to
          ' 20 give 2.5 and 12. The start uses the first subgroup's segment coefficients and the
          ' end uses the last subgroup's.
-         abrtmp(1) = _chartParams.arbar(_segments(1).Segment) + _chartParams.brbar(_segments(1).Segment) * _decimalPlaces
-         abrtmp(2) = _chartParams.arbar(_segments(_chartParams.obscount).Segment) + _chartParams.brbar(_segments(_chartParams.obscount).Segment) * _convergenceCount
+         abrtmp(1) = _chartParams.arbar(Math.Abs(_segments(1).Segment)) + _chartParams.brbar(Math.Abs(_segments(1).Segment)) * _decimalPlaces
+         abrtmp(2) = _chartParams.arbar(Math.Abs(_segments(_chartParams.obscount).Segment)) + _chartParams.brbar(Math.Abs(_segments(_chartParams.obscount).Segment)) * _convergenceCount
          ChartPresets.AddDataPoint(1, abrtmp(1), linedata(3).Groups(1))
          ChartPresets.AddDataPoint(_chartParams.obscount, abrtmp(2), linedata(3).Groups(1))
          If _chartParams.RangeChart = 0 Then
