@@ -50,7 +50,7 @@ Namespace Reporting
 
                     ' The centre is looked up by each point's Segment, so it can change value
                     ' between segments.
-                    ChartPresets.AddDataPoint(_dataFlag, _parameters.XCenter(_points(_dataFlag).Segment), plotLines(2).Groups(1))
+                    ChartPresets.AddDataPoint(_dataFlag, _parameters.XCenter(Math.Abs(_points(_dataFlag).Segment)), plotLines(2).Groups(1))
                 Next
 
                 ReDim limits(3)
@@ -114,7 +114,7 @@ Namespace Reporting
                     End If
 
                     ' The range centre line is taken per Segment from rcenter.
-                    ChartPresets.AddDataPoint(_dataFlag, _parameters.rcenter(_points(_dataFlag).Segment), plotLines(2).Groups(1))
+                    ChartPresets.AddDataPoint(_dataFlag, _parameters.rcenter(Math.Abs(_points(_dataFlag).Segment)), plotLines(2).Groups(1))
                 Next
 
                 If _parameters.RangeChart = 0 Then
