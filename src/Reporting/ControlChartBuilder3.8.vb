@@ -234,7 +234,7 @@ Namespace Reporting
                                                     _segments(_segmentIndex2).ExLimits.Upper, plotLines(4).Groups(1))
                     End If
 
-                    ChartPresets.AddDataPoint(_segmentIndex2, _chartParams.XCenter(_segments(_segmentIndex2).Segment), plotLines(2).Groups(1))
+                    ChartPresets.AddDataPoint(_segmentIndex2, _chartParams.XCenter(Math.Abs(_segments(_segmentIndex2).Segment)), plotLines(2).Groups(1))
 
                 Next _segmentIndex2
 
