@@ -36,7 +36,7 @@ Partial Friend NotInheritable Class ControlChartBuilder3
                 End If
 
                 ' The center is looked up per segment, which gives the chart its steps.
-                Call ChartPresets.AddDataPoint(_segmentIndex2, _chartParams.rcenter(_segments(_segmentIndex2).Segment), QCPlotData(2).Groups(1)) 'include individual segments
+                Call ChartPresets.AddDataPoint(_segmentIndex2, _chartParams.rcenter(Math.Abs(_segments(_segmentIndex2).Segment)), QCPlotData(2).Groups(1)) 'include individual segments
             Next _segmentIndex2
 
             Dim qplotla As LegendStructures.LabelSubstitutesType
