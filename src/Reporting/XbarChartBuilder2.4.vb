@@ -160,8 +160,8 @@ Partial Friend NotInheritable Class XbarChartBuilder2
             ' The trend value is axbar + ScaledXBarHigh * row for the segment of the first or last
             ' subgroup. For example, 10 + 0.5 * 1 = 10.5 and 10 + 0.5 * 20 = 20. It is drawn from
             ' x = 1 to x = obscount whatever the row range.
-            BXBar(1) = _chartParams.axbar(_subgroupData(1).Segment) + _chartParams.ScaledXBarHigh(_subgroupData(1).Segment) * _firstRow
-            BXBar(2) = _chartParams.axbar(_subgroupData(_chartParams.obscount).Segment) + _chartParams.ScaledXBarHigh(_subgroupData(_chartParams.obscount).Segment) * _iterationCount
+            BXBar(1) = _chartParams.axbar(Math.Abs(_subgroupData(1).Segment)) + _chartParams.ScaledXBarHigh(Math.Abs(_subgroupData(1).Segment)) * _firstRow
+            BXBar(2) = _chartParams.axbar(Math.Abs(_subgroupData(_chartParams.obscount).Segment)) + _chartParams.ScaledXBarHigh(Math.Abs(_subgroupData(_chartParams.obscount).Segment)) * _iterationCount
             ChartPresets.AddDataPoint(1, BXBar(1), P(3).Groups(1))
             ChartPresets.AddDataPoint(_chartParams.obscount, BXBar(2), P(3).Groups(1))
 
