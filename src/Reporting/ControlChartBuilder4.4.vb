@@ -122,8 +122,8 @@ Partial Friend NotInheritable Class ControlChartBuilder4
 			Dim xval(2) As Double
 			' Each end of the trend line uses the coefficients of its own row's segment, evaluated
 			' at _cursorX or _cursorY. The points are still placed at x = 1 and x = obscount.
-			xval(1) = _chartParams.axbar(_xbarRows(1).Segment) + _chartParams.ScaledXBarHigh(_xbarRows(1).Segment) * _cursorX
-			xval(2) = _chartParams.axbar(_xbarRows(_chartParams.obscount).Segment) + _chartParams.ScaledXBarHigh(_xbarRows(_chartParams.obscount).Segment) * _cursorY
+			xval(1) = _chartParams.axbar(Math.Abs(_xbarRows(1).Segment)) + _chartParams.ScaledXBarHigh(Math.Abs(_xbarRows(1).Segment)) * _cursorX
+			xval(2) = _chartParams.axbar(Math.Abs(_xbarRows(_chartParams.obscount).Segment)) + _chartParams.ScaledXBarHigh(Math.Abs(_xbarRows(_chartParams.obscount).Segment)) * _cursorY
 			Call ChartPresets.AddDataPoint(1.0#, xval(1), P(3).Groups(1))
 			Call ChartPresets.AddDataPoint(CDbl(_chartParams.obscount), xval(2), P(3).Groups(1))
 
