@@ -881,12 +881,12 @@ Errorblock:
 
                 ' The centre line is drawn only from the first to the last charted point, each
                 ' using its own segment's centre.
-                ChartPresets.AddDataPoint(1, Parms(1).XCenter(ChartPoints(1).Segment), Segments(2).Groups(1))
-                ChartPresets.AddDataPoint(ChartCount, Parms(1).XCenter(ChartPoints(ChartCount).Segment), Segments(2).Groups(1))
+                ChartPresets.AddDataPoint(1, Parms(1).XCenter(Math.Abs(ChartPoints(1).Segment)), Segments(2).Groups(1))
+                ChartPresets.AddDataPoint(ChartCount, Parms(1).XCenter(Math.Abs(ChartPoints(ChartCount).Segment)), Segments(2).Groups(1))
 
                 Dim xbartrend(0 To 2) As Double
-                xbartrend(1) = Parms(1).axbar(ChartPoints(1).Segment) + Parms(1).ScaledXBarHigh(ChartPoints(1).Segment) * Parms(1).ChartRows.First
-                xbartrend(2) = Parms(1).axbar(ChartPoints(ChartCount).Segment) + Parms(1).ScaledXBarHigh(ChartPoints(ChartCount).Segment) * Parms(1).ChartRows.Last
+                xbartrend(1) = Parms(1).axbar(Math.Abs(ChartPoints(1).Segment)) + Parms(1).ScaledXBarHigh(Math.Abs(ChartPoints(1).Segment)) * Parms(1).ChartRows.First
+                xbartrend(2) = Parms(1).axbar(Math.Abs(ChartPoints(ChartCount).Segment)) + Parms(1).ScaledXBarHigh(Math.Abs(ChartPoints(ChartCount).Segment)) * Parms(1).ChartRows.Last
                 ChartPresets.AddDataPoint(1, xbartrend(1), Segments(3).Groups(1))
                 ChartPresets.AddDataPoint(ChartCount, xbartrend(2), Segments(3).Groups(1))
 
