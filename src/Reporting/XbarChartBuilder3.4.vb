@@ -148,8 +148,8 @@ Partial Friend NotInheritable Class XbarChartBuilder3
             ' The center line is axbar plus ScaledXBarHigh times the row. It is drawn straight
             ' from x = 1 to x = obscount. For example, axbar 10, slope 0.5 and _firstRow 2 give
             ' 11.
-            xBarCL(1) = _parms.axbar(_points(1).Segment) + _parms.ScaledXBarHigh(_points(1).Segment) * _firstRow
-            xBarCL(2) = _parms.axbar(_points(_parms.obscount).Segment) + _parms.ScaledXBarHigh(_points(_parms.obscount).Segment) * _frameIndex
+            xBarCL(1) = _parms.axbar(Math.Abs(_points(1).Segment)) + _parms.ScaledXBarHigh(Math.Abs(_points(1).Segment)) * _firstRow
+            xBarCL(2) = _parms.axbar(Math.Abs(_points(_parms.obscount).Segment)) + _parms.ScaledXBarHigh(Math.Abs(_points(_parms.obscount).Segment)) * _frameIndex
 
             Call ChartPresets.AddDataPoint(CDbl(1), CDbl(xBarCL(1)), XBARplotData(3).Groups(1))
             Call ChartPresets.AddDataPoint(CDbl(_parms.obscount), CDbl(xBarCL(2)), XBARplotData(3).Groups(1))
