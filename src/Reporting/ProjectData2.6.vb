@@ -48,7 +48,7 @@ Partial Friend NotInheritable Class ProjectData2
                 End If
 
                 'xcenter
-                ChartPresets.AddDataPoint(_pointIndex, _parameters.XCenter(_subgroupResults(_pointIndex).Segment), plotLines(2).Groups(1))
+                ChartPresets.AddDataPoint(_pointIndex, _parameters.XCenter(Math.Abs(_subgroupResults(_pointIndex).Segment)), plotLines(2).Groups(1))
             Next
 
             ' Index 0 is unused; 1 is the target, 2 the lower spec and 3 the upper spec.
