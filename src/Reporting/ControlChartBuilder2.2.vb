@@ -623,9 +623,11 @@ Partial Friend NotInheritable Class ControlChartBuilder2
                     Case 2
                     Case 3
                     Case 4
+                        _parameters.CalcRows.RowKeepMethod = 1
                         _designCode = StringTable.ReadString(946769) & _materialFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcOneVal, _materialFactors(1))
 
                     Case 5
+                        _parameters.CalcRows.RowKeepMethod = 1
                         _designCode = StringTable.ReadString(946769) & _geometryFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcOneVal, _geometryFactors(1))
 
                 End Select
