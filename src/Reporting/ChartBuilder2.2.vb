@@ -575,8 +575,10 @@ skiphere2:
                     Case 3
 
                     Case 4
+                        _parameters.CalcRows.RowKeepMethod = 1
                         _fileName = StringTable.ReadString(946769) & _crossFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcOneVal, _crossFactors(1))
                     Case 5
+                        _parameters.CalcRows.RowKeepMethod = 1
                         _fileName = StringTable.ReadString(946769) & _interactionFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcOneVal, _interactionFactors(1))
                     Case Else
 
