@@ -561,11 +561,13 @@ Partial Friend NotInheritable Class ProjectData2
                 Select Case _parameters.CalcRows.Method
                     Case 0, 1, 2, 3
                     Case 4 ' one value to keep
+                        _parameters.CalcRows.RowKeepMethod = 1
                         _reportTitle = StringTable.ReadString(946769) _
                             + _windFactors(1).VarNameLabel _
                             + StringTable.ReadString(946784) _
                             + ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcOneVal, _windFactors(1))
                     Case 5 ' one value to remove
+                        _parameters.CalcRows.RowKeepMethod = 1
                         _reportTitle = StringTable.ReadString(946769) _
                                 + _snowFactors(1).VarNameLabel _
                                 + StringTable.ReadString(946801) _
