@@ -688,8 +688,10 @@ Namespace Reporting
                         Case 0, 1, 2, 3
 
                         Case 4
+                            _chartParams.CalcRows.RowKeepMethod = 1
                             _baseLabel = StringTable.ReadString(946769) & _randomFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, _randomFactors(1))
                         Case 5
+                            _chartParams.CalcRows.RowKeepMethod = 1
                             _baseLabel = StringTable.ReadString(946769) & _blockFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, _blockFactors(1))
                     End Select
 
