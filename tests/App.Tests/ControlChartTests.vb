@@ -111,15 +111,25 @@ Public Class ControlChartTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub IndividualsSigmaFromTheStandardDeviationIsCorrectedByC4()
+        ' Procedure 328 with subgroups of 1 and sigma from the standard deviation (15 = 1): the 12
+        ' values have s = Sqrt(15 / 11) = 1.1677484 and c4(12) = 0.9775594, so sigma is
+        ' 1.1677484 / 0.9775594 = 1.1945550, not s itself.
+        Dim report As String = RunSubgroupChart(328, {4, 5, 6, 5, 6, 7, 3, 5, 7, 6, 6, 6}, 1, "1")
+        Assert.Contains("1.1677481.194555", report)
+    End Sub
+
     ''' <summary>
     ''' Types the values into column 1 and runs the subgroup chart procedure procId as PanelFrm's
     ''' dispatch calls it, with the slots these panels share (LocalizedStrings, cases 321 to 329):
     ''' the response column (208) in fixed subgroups (207 = 0, 225 = 1) of 3 (211), all rows,
     ''' 3-sigma primary and no secondary limits (12, 13, 15), no specification limits or target
     ''' (33 to 35), computed mean and sigma (36, 39), the group statistics (46) and the run report
-    ''' (48), no chart (49). Gives the report window's text.
+    ''' (48), no chart (49). Gives the report window's text. subgroupSize replaces the 3, and
+    ''' sigmaKind, when given, fills slot 15 (ControlChartBuilder2's choice of sigma estimate).
     ''' </summary>
-    Private Shared Function RunSubgroupChart(ByVal procId As Integer, ByVal column() As Double) As String
+    Private Shared Function RunSubgroupChart(ByVal procId As Integer, ByVal column() As Double, Optional ByVal subgroupSize As Integer = 3, Optional ByVal sigmaKind As String = Nothing) As String
         Values.NumberFormat = Globalization.CultureInfo.CurrentCulture.NumberFormat
         ProcedureRun.TypeColumns(column)
         Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(330)
@@ -128,7 +138,8 @@ Public Class ControlChartTests
         Next
         panel.PanelObjects(208).V(0) = "1"
         panel.PanelObjects(225).V(0) = 1
-        panel.PanelObjects(211).V(0) = 3
+        panel.PanelObjects(211).V(0) = subgroupSize
+        If sigmaKind IsNot Nothing Then panel.PanelObjects(15).V(0) = sigmaKind
         panel.PanelObjects(12).V(0) = "3"
         panel.PanelObjects(13).V(0) = "0"
         panel.PanelObjects(46).V(0) = 1

@@ -13,15 +13,17 @@ Public Class MetaAnalysisTests
     ''' Case 541 and 542) lays out and the entries read: the six columns (1 to 4, 18, 19), no study
     ''' label or group column (5, 6), 95% limits (12), the study table (16) and the pooled
     ''' estimates (17), the first interval kind (88 = 0), the first entry of each format list.
-    ''' Runs procId's entry and gives the report text.
+    ''' Runs procId's entry and gives the report text. groups, when given, goes into column 7 as
+    ''' the group column (6).
     ''' </summary>
-    Private Shared Function RunMeans(ByVal procId As Integer) As String
+    Private Shared Function RunMeans(ByVal procId As Integer, Optional ByVal groups() As Double = Nothing) As String
         Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
         Dim studies(,) As Double = {{20, 10, 4, 20, 8, 4}, {30, 12, 5, 30, 11, 5}, {25, 11, 3, 25, 10, 3}}
         For row As Integer = 0 To 2
             For col As Integer = 0 To 5
                 grid.Sheet.SetValue(row, col, studies(row, col))
             Next
+            If groups IsNot Nothing Then grid.Sheet.SetValue(row, 6, groups(row))
         Next
         ProcedureRun.OpenReportWindows()
         Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(154)
@@ -32,7 +34,7 @@ Public Class MetaAnalysisTests
         panel.PanelObjects(18).V(0) = "5"
         panel.PanelObjects(19).V(0) = "6"
         panel.PanelObjects(5).V(0) = ""
-        panel.PanelObjects(6).V(0) = ""
+        panel.PanelObjects(6).V(0) = If(groups Is Nothing, "", "7")
         panel.PanelObjects(12).V(0) = "95"
         panel.PanelObjects(42).V(0) = ""
         panel.PanelObjects(16).V(0) = 1
@@ -60,6 +62,14 @@ Public Class MetaAnalysisTests
         Dim report As String = RunMeans(541)
         Assert.Contains("12010420844020]", report)
         Assert.Contains("1.239107332624870.6185238331703860.02682289603099622.451391769218742.00332997076853", report)
+    End Sub
+
+    <Fact>
+    Public Sub MeansStudyTableEndsEachGroupWithItsPooledRow()
+        ' Studies 1 and 2 in group 1, study 3 in group 2: group 1's pooled difference is (2 *
+        ' 0.625 + 1 * 0.6) / 1.225 = 1.5102041, written in its summary row after the two studies.
+        Dim report As String = RunMeans(541, {1, 1, 2})
+        Assert.Contains("230125301156010], 1.510204081632650000], ", report)
     End Sub
 
     <Fact>
