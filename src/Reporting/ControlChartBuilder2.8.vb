@@ -103,9 +103,8 @@ Namespace Reporting
                             End If
                         Next _pageNumber
 
-                        ' Only Xruns is counted here. When ChartType is not 1 the loop sets Rruns,
-                        ' so the count comes from any Xruns already on the point.
-                        If _points(_dataFlag).Xruns <> 0 Then
+                        ' A point counts once, from whichever run field the loop set.
+                        If _points(_dataFlag).Xruns <> 0 Or _points(_dataFlag).Rruns <> 0 Then
                             _parameters.NumExceptions = _parameters.NumExceptions + 1
                         End If
 
