@@ -197,7 +197,7 @@ Namespace Reporting
 
 
                         ' A point adds at most one exception, however many patterns fired for it.
-                        If _subgroupResults(_pointIndex).Xruns <> 0 Then _parameters.NumExceptions += 1
+                        If _subgroupResults(_pointIndex).Xruns <> 0 Or _subgroupResults(_pointIndex).Rruns <> 0 Then _parameters.NumExceptions += 1
                     End If
                 Next
 
