@@ -67,6 +67,7 @@ Namespace Reporting
                                 _dataMin = _dataMax
                                 If _dataMin = 0.0# Then _dataMin = 1.0#
                             End If
+                            If _dataMin = 0.0# Then _startRow = 1
                             ' Except for chart type 3, a count larger than the sample size rejects
                             ' the row.
                             If _chartParams.ChartType <> 3 Then
