@@ -98,6 +98,9 @@ Namespace Reporting
                                     _leftMargin = 1
                                 End If
                             End If
+                            If _leftMargin = 0 Then
+                                _topMargin = 1
+                            End If
                             ' Only chart type 3 accepts more counts than the sample size. For the
                             ' others, a count above the size would give a ratio over 1.
                             If _chartParams.ChartType <> 3 AndAlso _leftMargin < _rightMargin Then
