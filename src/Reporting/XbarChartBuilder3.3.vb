@@ -94,6 +94,7 @@ Namespace Reporting
                                 _pointRadius = _pointSpacing
                                 If _pointRadius = 0.0R Then _pointRadius = 1.0R
                             End If
+                            If _pointRadius = 0.0R Then _firstVisibleRow = 1
                             ' For every type except 3, the count may not exceed its size, so the
                             ' ratio stays at or below 1.
                             If _parms.ChartType <> 3 Then
