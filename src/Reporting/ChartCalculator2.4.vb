@@ -580,7 +580,7 @@ Partial Friend NotInheritable Class ChartCalculator2
                 ' degree of freedom, otherwise it gets 0.
                 If _yValues(_chartIndex) > 1 Then     'use unbiased estimate
                     _smoothedValues(_chartIndex) = _xValues(_chartIndex) / _yValues(_chartIndex)
-                    If _reportMode = 1 Then _gridWeights(_chartIndex, 1) = Math.Sqrt(_zValues(_chartIndex) / _weightsVector(_chartIndex))
+                    If _reportMode = 1 AndAlso _weightsVector(_chartIndex) > 0 Then _gridWeights(_chartIndex, 1) = Math.Sqrt(_zValues(_chartIndex) / _weightsVector(_chartIndex))
                 Else                            'not enough rows to calc variance
                     _smoothedValues(_chartIndex) = 0
                     _gridWeights(_chartIndex, 1) = 0
