@@ -456,7 +456,7 @@ Partial Friend NotInheritable Class ProjectData2
 			' zero unless more than one degree of freedom was collected.
 			If _valuesB(_chartColumn) > 1.0# Then
 				_lengthVector(_chartColumn) = _valuesA(_chartColumn) / _valuesB(_chartColumn)
-				If _modeIndex = 1 Then _dampingMatrix(_chartColumn, 1) = Sqrt(_valuesC(_chartColumn) / _valuesD(_chartColumn))
+				If _modeIndex = 1 AndAlso _valuesD(_chartColumn) > 0.0# Then _dampingMatrix(_chartColumn, 1) = Sqrt(_valuesC(_chartColumn) / _valuesD(_chartColumn))
 			Else
 				_lengthVector(_chartColumn) = 0.0#
 				_dampingMatrix(_chartColumn, 1) = 0.0#
