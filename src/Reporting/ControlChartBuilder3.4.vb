@@ -702,7 +702,7 @@ Partial Friend NotInheritable Class ControlChartBuilder3
          If ((_yCoordinates(_segmentIndex) > 1.0#)) Then
             _trendValues(_segmentIndex) = _xCoordinates(_segmentIndex) / _yCoordinates(_segmentIndex)
 
-            If ((_dimensionCount = 1)) Then
+            If ((_dimensionCount = 1) AndAlso (_lineCoordinates(_segmentIndex) > 0.0#)) Then
                _plotGrid(_segmentIndex, 1) = Math.Sqrt(_zCoordinates(_segmentIndex) / _lineCoordinates(_segmentIndex))
             End If
          Else
