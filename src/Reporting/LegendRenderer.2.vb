@@ -585,7 +585,7 @@ Namespace Reporting
 								TestActive = False
 								If Gr.Axis(Gr.Meta.LoHort).TickMajor.Active Then TestActive = True
 								If Gr.Axis(Gr.Meta.LoHort).TickMinor.Active Then TestActive = True
-								AxisHelper.DefineTickLabels(6, Gr.Axis(Gr.Meta.LoHort), Gr.Meta, Gph)
+								If TestActive Then AxisHelper.DefineTickLabels(6, Gr.Axis(Gr.Meta.LoHort), Gr.Meta, Gph)
 
 							Case 7
 								If Gr.Axis(Gr.Meta.LoVert).Line.Active = 1 Then
