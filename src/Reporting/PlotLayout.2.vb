@@ -1215,7 +1215,7 @@ Partial Module PlotLayout
                             bXTick = False
                             If BA.Axis(3).TickMajor.Active Then bXTick = True
                             If BA.Axis(3).TickMinor.Active Then bXTick = True
-                            AxisHelper.Plot1AxisLine(6, BA.Axis(3), BA.Meta, g1)
+                            If bXTick Then AxisHelper.Plot1AxisLine(6, BA.Axis(3), BA.Meta, g1)
 
                         Case 2      ' draw x grid
                             bXGrid = False
