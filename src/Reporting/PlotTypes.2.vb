@@ -922,7 +922,7 @@ Namespace Reporting
                                 show = False
                                 If plot.Axis(3).TickMajor.Active <> 0 Then show = True
                                 If plot.Axis(3).TickMinor.Active <> 0 Then show = True
-                                AxisHelper.PrintAxis(6, plot.Axis(3), plot.Meta, gr)
+                                If show Then AxisHelper.PrintAxis(6, plot.Axis(3), plot.Meta, gr)
                             Case 2
                                 show = False
                                 If plot.Axis(2).GridMajor.Active <> 0 Then show = True
