@@ -380,8 +380,10 @@ Namespace Reporting
 				Select Case _chartParams.CalcRows.Method
 					Case 0 To 3
 					Case 4
+						_chartParams.CalcRows.RowKeepMethod = 1
 						_statusMessage = StringTable.ReadString(946769) + _rowFactors(1).VarNameLabel + StringTable.ReadString(946784) + ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, _rowFactors(1))
 					Case 5
+						_chartParams.CalcRows.RowKeepMethod = 1
 						_statusMessage = StringTable.ReadString(946769) + _columnFactors(1).VarNameLabel + StringTable.ReadString(946801) + ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, _columnFactors(1))
 					Case Else
 				End Select
