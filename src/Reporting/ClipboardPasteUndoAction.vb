@@ -165,7 +165,6 @@ Namespace Reporting
                             ' Each line is split again here. lineFields takes this line's own field
                             ' count, so a short line writes fewer cells.
                             lineFields = SeriesModule.SplitByAnyChar(_lines(lineNo), StringTable.ReadString(279731), _fields)
-                            fieldIndex = 0
                             For columnBlock As Integer = 1 To _columnRepeat
                                 fieldIndex = (columnBlock - 1) * _cols
                                 For fieldNo As Integer = 1 To lineFields
@@ -186,7 +185,6 @@ Namespace Reporting
                                 ProcDataHelpers.SetStatusMessage(StringTable.ReadString(1449783) & _sourceRange.Column + counter, True, True)
                             End If
                             lineFields = SeriesModule.SplitByAnyChar(_lines(lineIndex), StringTable.ReadString(279731), _fields)
-                            fieldIndex = 0
                             For rowBlock As Integer = 1 To _rowRepeat
                                 fieldIndex = (rowBlock - 1) * _rows
                                 For fieldNo As Integer = 1 To lineFields
@@ -204,20 +202,15 @@ Namespace Reporting
                     Next
                 End If
 
-                ProcDataHelpers.SetStatusMessage("", False, False)
-                Cursor.Current = Cursors.Default
-            Catch ex As Exception
+            Finally
+                ' Runs on success and before a write's error is passed on, so the layout is always
+                ' resumed.
                 ProcDataHelpers.SetStatusMessage("", False, False)
                 Cursor.Current = Cursors.Default
                 If lockLayout Then
                     AppHost.Forms.GetActiveForm().GetSpreadControl().ResumeLayout()
                 End If
-                Throw
             End Try
-            ' Resumed here on success; the Catch resumes it before passing the error on.
-            If lockLayout Then
-                AppHost.Forms.GetActiveForm().GetSpreadControl().ResumeLayout()
-            End If
         End Sub
         Private Sub PreparePaste(ByRef cancel As Boolean)
             ' A selection of more than one range is refused.
