@@ -17,7 +17,26 @@ Public Class AttributeChartTests
         ' so 0) and 0.38953080, written under segment 1. The np and u charts list each subgroup's
         ' row, proportion and sample size. The cells of a row stand side by side, as their
         ' separators are blank.
-        ProcedureRun.TypeColumns({2, 4, 3, 1, 5}, {20, 20, 20, 20, 20})
+        Assert.Contains(expected, RunAttributeChart(procId, {2, 4, 3, 1, 5}, {20, 20, 20, 20, 20}))
+    End Sub
+
+    <Theory>
+    <InlineData(353)>
+    <InlineData(355)>
+    Public Sub AttributeChartsLeaveOutASubgroupOfSizeZero(ByVal procId As Integer)
+        ' The same five subgroups and a sixth row with count 0 in a sample of 0: that row has no
+        ' proportion (0 / 0), so only rows 1 to 5 are listed, as before.
+        Dim report As String = RunAttributeChart(procId, {2, 4, 3, 1, 5, 0}, {20, 20, 20, 20, 20, 0})
+        Assert.Contains("50.2520]", report)
+        Assert.DoesNotContain("6NaN", report)
+    End Sub
+
+    ''' <summary>
+    ''' Types the counts into column 1 and the sample sizes into column 2, runs procId's entry as
+    ''' PanelFrm's dispatch calls it and gives the report text.
+    ''' </summary>
+    Private Shared Function RunAttributeChart(ByVal procId As Integer, ByVal counts() As Double, ByVal sizes() As Double) As String
+        ProcedureRun.TypeColumns(counts, sizes)
         Values.NumberFormat = Globalization.CultureInfo.CurrentCulture.NumberFormat
 
         ' The slots their panels (FormLayouts2, cases 352 to 355) fill and the entries read:
@@ -46,37 +65,7 @@ Public Class AttributeChartTests
                 newProc.LoadXbarChart(procId, panel.PanelObjects, panel)
         End Select
         GlobalSettings.IsProbabilityCalculated = False
-        Assert.Contains(expected, GlobalSettings.LastOutputForm.TextControl1.Text)
-    End Sub
-
-    <Theory>
-    <InlineData(353)>
-    <InlineData(355)>
-    Public Sub AttributeChartsLeaveOutASubgroupOfSizeZero(ByVal procId As Integer)
-        ' The same five subgroups and a sixth row with count 0 in a sample of 0: that row has no
-        ' proportion (0 / 0), so only rows 1 to 5 are listed, as before.
-        ProcedureRun.TypeColumns({2, 4, 3, 1, 5, 0}, {20, 20, 20, 20, 20, 0})
-        Values.NumberFormat = Globalization.CultureInfo.CurrentCulture.NumberFormat
-        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(266)
-        For Each textSlot As Integer In {3, 31, 32, 34, 35, 36, 37, 72, 217, 219, 221, 223, 227, 228}
-            panel.PanelObjects(textSlot).V(0) = ""
-        Next
-        panel.PanelObjects(1).V(0) = "2"
-        panel.PanelObjects(2).V(0) = "1"
-        panel.PanelObjects(13).V(0) = "3"
-        panel.PanelObjects(14).V(0) = "0"
-
-        If procId = 353 Then
-            Dim newProc As New XbarChartBuilder3
-            newProc.BuildXbarChart(procId, panel.PanelObjects, panel)
-        Else
-            Dim newProc As New ControlChartBuilder4
-            newProc.LoadXbarChart(procId, panel.PanelObjects, panel)
-        End If
-        GlobalSettings.IsProbabilityCalculated = False
-        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
-        Assert.Contains("50.2520]", report)
-        Assert.DoesNotContain("6NaN", report)
-    End Sub
+        Return GlobalSettings.LastOutputForm.TextControl1.Text
+    End Function
 
 End Class

@@ -45,16 +45,7 @@ Public Class ChartTests
 
     <Fact>
     Public Sub BarChart3DCategoryAxisSpansTheGroupsOfTheRows()
-        Dim frm As ZENDEZO.BarChart3DFrm = OpenBarChart(ZENDEZO.Enums._FormType.BarChart3DFrm1)
-        frm.BoxPlotData.SPL.NumRows = 3
-        frm.BoxPlotData.SPL.NumGrp1s = 3
-        ReDim frm.BoxPlotData.SPL.Grp1Name(3)
-        ReDim frm.BoxPlotData.XYData(3)
-        For row As Integer = 1 To 3
-            frm.BoxPlotData.XYData(row).Grp1 = row : frm.BoxPlotData.XYData(row).Y = row - 2
-        Next
-
-        BuildRanges(frm)
+        Dim frm As ZENDEZO.BarChart3DFrm = BuildRanges({-1, 0, 1})
 
         ' Groups 1 to 3 with one factor are padded by one group either side: 0 to 4.
         Assert.Equal(0.0, frm.Chart.Axis(2).Ref.DataMin)
@@ -63,17 +54,7 @@ Public Class ChartTests
 
     <Fact>
     Public Sub BarChart3DValueAxisReachesDownToANegativeBar()
-        Dim frm As ZENDEZO.BarChart3DFrm = OpenBarChart(ZENDEZO.Enums._FormType.BarChart3DFrm1)
-        frm.BoxPlotData.SPL.NumRows = 3
-        frm.BoxPlotData.SPL.NumGrp1s = 3
-        ReDim frm.BoxPlotData.SPL.Grp1Name(3)
-        ReDim frm.BoxPlotData.XYData(3)
-        frm.BoxPlotData.XYData(1).Y = 2 : frm.BoxPlotData.XYData(2).Y = -3 : frm.BoxPlotData.XYData(3).Y = 4
-        For row As Integer = 1 To 3
-            frm.BoxPlotData.XYData(row).Grp1 = row
-        Next
-
-        BuildRanges(frm)
+        Dim frm As ZENDEZO.BarChart3DFrm = BuildRanges({2, -3, 4})
 
         ' The data range is rescaled from the bars; the bar of -3 keeps the value axis below 0.
         Assert.True(frm.Chart.Axis(0).Ref.DataMin <= -3.0, "value axis starts at " & frm.Chart.Axis(0).Ref.DataMin)
@@ -97,16 +78,26 @@ Public Class ChartTests
     End Function
 
     ''' <summary>
-    ''' The program's build step (BarChart3DBuilder.Build) up to the axis ranges it sets; under the blank
-    ''' string store it stops after them, at the label fonts or grid styles the defaults leave unset.
+    ''' A bar chart of three rows in groups 1 to 3 with the bar values y, through the program's build
+    ''' step (BarChart3DBuilder.Build) up to the axis ranges it sets; under the blank string store it
+    ''' stops after them, at the label fonts or grid styles the defaults leave unset.
     ''' </summary>
-    Private Shared Sub BuildRanges(ByVal frm As ZENDEZO.BarChart3DFrm)
+    Private Shared Function BuildRanges(ByVal y() As Double) As ZENDEZO.BarChart3DFrm
+        Dim frm As ZENDEZO.BarChart3DFrm = OpenBarChart(ZENDEZO.Enums._FormType.BarChart3DFrm1)
+        frm.BoxPlotData.SPL.NumRows = 3
+        frm.BoxPlotData.SPL.NumGrp1s = 3
+        ReDim frm.BoxPlotData.SPL.Grp1Name(3)
+        ReDim frm.BoxPlotData.XYData(3)
+        For row As Integer = 1 To 3
+            frm.BoxPlotData.XYData(row).Grp1 = row : frm.BoxPlotData.XYData(row).Y = y(row - 1)
+        Next
         Try
             BarChart3DBuilder.Build(frm.BoxPlotData, frm.Chart, frm.ChartControl)
         Catch ex As NullReferenceException
         Catch ex As ArgumentException
         End Try
-    End Sub
+        Return frm
+    End Function
 
     ''' <summary>Where the chart control paints the fill colour of each group 1 to count.</summary>
     Private Shared Function PaintedBars(ByVal frm As ZENDEZO.BarChart3DFrm, ByVal count As Integer) As Rectangle()

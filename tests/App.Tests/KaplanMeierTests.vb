@@ -141,35 +141,8 @@ Public Class KaplanMeierTests
         ' b1 = 0.0744563, where it is -5.575663; at the least-squares start (0.388362, 0.189712)
         ' it is -5.866968.
         ProcedureRun.TypeColumns({1, 2, 3, 4, 5}, {1, 1, 2, 1, 1}, {3, 1, 2, 5, 4})
-        ' The slots procedure 103's entry reads: time column 1, status column 2 (failure code 1,
-        ' right-censored 2), x column 3, no stress, frequency or interval column, the first
-        ' distribution (exponential on log time), step 1 at most 100 times to a relative change of
-        ' 0.000001, 95% limits and the report sections (59 to 62 and 66; the plots, 63 to 65 and
-        ' 70, stop at a number format kept in the blank string store).
-        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(340)
-        panel.PanelObjects(1).V(0) = "1"
-        panel.PanelObjects(3).V(0) = "2"
-        panel.PanelObjects(4).V(0) = "3"
-        For Each slot As Integer In {5, 10, 15, 155, 158, 159}
-            panel.PanelObjects(slot).V(0) = ""
-        Next
-        panel.PanelObjects(156).V(0) = "1"
-        panel.PanelObjects(157).V(0) = "2"
-        panel.PanelObjects(152).V(0) = "1"
-        panel.PanelObjects(8).V(0) = "0.05"
-        panel.PanelObjects(12).V(0) = "100"
-        panel.PanelObjects(13).V(0) = "0.000001"
-        For Each section As Integer In {59, 60, 61, 62, 66}
-            panel.PanelObjects(section).V(0) = 1
-        Next
-
-        Dim procId As Integer = 103
-        Dim newProc As New CensorSummaryReport
-        newProc.LoadSettings(procId, panel.PanelObjects, panel)
-        GlobalSettings.IsProbabilityCalculated = False
-
         ' The coefficients with their limits, and the log likelihood.
-        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Dim report As String = RunCensoredRegression("")
         Assert.Contains("1.074153", report)
         Assert.Contains("0.07445632", report)
         Assert.Contains("-5.575663", report)
@@ -181,30 +154,7 @@ Public Class KaplanMeierTests
         ' (code 3) while no interval column is given: that row is left out, so the fit is the
         ' one above.
         ProcedureRun.TypeColumns({1, 2, 3, 4, 5, 6}, {1, 1, 2, 1, 1, 3}, {3, 1, 2, 5, 4, 6})
-        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(340)
-        panel.PanelObjects(1).V(0) = "1"
-        panel.PanelObjects(3).V(0) = "2"
-        panel.PanelObjects(4).V(0) = "3"
-        For Each slot As Integer In {5, 10, 15, 155, 158}
-            panel.PanelObjects(slot).V(0) = ""
-        Next
-        panel.PanelObjects(156).V(0) = "1"
-        panel.PanelObjects(157).V(0) = "2"
-        panel.PanelObjects(159).V(0) = "3"
-        panel.PanelObjects(152).V(0) = "1"
-        panel.PanelObjects(8).V(0) = "0.05"
-        panel.PanelObjects(12).V(0) = "100"
-        panel.PanelObjects(13).V(0) = "0.000001"
-        For Each section As Integer In {59, 60, 61, 62, 66}
-            panel.PanelObjects(section).V(0) = 1
-        Next
-
-        Dim procId As Integer = 103
-        Dim newProc As New CensorSummaryReport
-        newProc.LoadSettings(procId, panel.PanelObjects, panel)
-        GlobalSettings.IsProbabilityCalculated = False
-
-        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Dim report As String = RunCensoredRegression("3")
         Assert.Contains("1.074153", report)
         Assert.Contains("0.07445632", report)
         Assert.Contains("-5.575663", report)
@@ -242,5 +192,41 @@ Public Class KaplanMeierTests
             Assert.Equal(times(row - 1), CDbl(stored(row, 1)))
         Next
     End Sub
+
+    ''' <summary>
+    ''' Runs the censored regression (procedure 103) on the columns typed in, as PanelFrm's dispatch
+    ''' calls it, and gives the report text. intervalCode is the status code of an interval row
+    ''' (slot 159), or empty for none.
+    ''' </summary>
+    Private Shared Function RunCensoredRegression(ByVal intervalCode As String) As String
+        ' The slots procedure 103's entry reads: time column 1, status column 2 (failure code 1,
+        ' right-censored 2), x column 3, no stress, frequency or interval column, the first
+        ' distribution (exponential on log time), step 1 at most 100 times to a relative change of
+        ' 0.000001, 95% limits and the report sections (59 to 62 and 66; the plots, 63 to 65 and
+        ' 70, stop at a number format kept in the blank string store).
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(340)
+        panel.PanelObjects(1).V(0) = "1"
+        panel.PanelObjects(3).V(0) = "2"
+        panel.PanelObjects(4).V(0) = "3"
+        For Each slot As Integer In {5, 10, 15, 155, 158}
+            panel.PanelObjects(slot).V(0) = ""
+        Next
+        panel.PanelObjects(156).V(0) = "1"
+        panel.PanelObjects(157).V(0) = "2"
+        panel.PanelObjects(159).V(0) = intervalCode
+        panel.PanelObjects(152).V(0) = "1"
+        panel.PanelObjects(8).V(0) = "0.05"
+        panel.PanelObjects(12).V(0) = "100"
+        panel.PanelObjects(13).V(0) = "0.000001"
+        For Each section As Integer In {59, 60, 61, 62, 66}
+            panel.PanelObjects(section).V(0) = 1
+        Next
+
+        Dim procId As Integer = 103
+        Dim newProc As New CensorSummaryReport
+        newProc.LoadSettings(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+        Return GlobalSettings.LastOutputForm.TextControl1.Text
+    End Function
 
 End Class
