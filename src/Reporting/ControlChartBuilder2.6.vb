@@ -104,7 +104,7 @@ Namespace Reporting
                 ' target and spec lines.
                 For _dataFlag = 1 To _parameters.obscount
                     If _parameters.PrimaryFlag = 0 Then
-                        ChartPresets.AddDataPointWithLabels(_dataFlag, _points(_dataFlag).EwmaRbar, -1.7E+308, -1.7E+308, True, plotLines(1).Groups(1), _points(_dataFlag).Xruns, _lineNames(_dataFlag), _columnNames(_dataFlag))
+                        ChartPresets.AddDataPointWithLabels(_dataFlag, _points(_dataFlag).EwmaRbar, -1.7E+308, -1.7E+308, True, plotLines(1).Groups(1), _points(_dataFlag).Rruns, _lineNames(_dataFlag), _columnNames(_dataFlag))
                     Else
                         ChartPresets.AddDataPointWithLabels(_dataFlag, _points(_dataFlag).EwmaRbar, -1.7E+308, -1.7E+308, _points(_dataFlag).EwmaRbar > _points(_dataFlag).ErLimits.Upper Or _points(_dataFlag).EwmaRbar < _points(_dataFlag).ErLimits.Lower, plotLines(1).Groups(1), _points(_dataFlag).Rruns, _lineNames(_dataFlag), _columnNames(_dataFlag))
                     End If
