@@ -201,7 +201,7 @@ Partial Friend NotInheritable Class ControlChartBuilder3
 
                 ChartHelpers.PollForCancel()
 
-                If _sampleCounts(_segmentIndex) > 0.0# Then
+                If _sampleCounts(_segmentIndex) > 1.0# Then
                     _sampleMeans(_segmentIndex) = _sampleMeans(_segmentIndex) / _sampleCounts(_segmentIndex)
                     ' Sample variance is (Σx² − n·mean²)/(n − 1). For 2, 4, 6 this gives (56 −
                     ' 48)/2 = 4, so the SD is 2.
