@@ -316,6 +316,7 @@ Namespace Reporting
 				End If
 			End If
 			If _chartParams.PointLabelVar > 0 Then
+				Call ProcDataHelpers.ReadVarInfoFromActiveSheet(AppEnums.SettingKey.Three, _chartParams.PointLabelVar, _varInfo)
 				_valueItems(_sessionId).InternalType = ZENDEZO.Enums._InternalType.Text
 				If Len(_varInfo.Format) > 0 Then
 					_valueItems(_sessionId).Format = _varInfo.Format
