@@ -221,12 +221,12 @@ Partial Friend NotInheritable Class CorrelationAnalysis
                 If value <> -1.7E+308 Then
                     ' Percents use the unrounded eigenvalue over eigenSum. For eigenvalues 3 and 1
                     ' this gives 75 and 25, with cumulative 75 and 100.
-                    If value >= 0 Then
+                    If value > 0 Then
                         pctValues(position) = value / eigenSum * 100.0#
                         ' The slot was just cleared by ReDim, so this is the previous cumulative
                         ' plus this percent.
                         cumPctValues(position) = cumPctValues(position) + (pctValues(position) + cumPctValues(position - 1))
-                    ElseIf value = 0 Then
+                    Else
                         pctValues(position) = -1.7E+308
                         cumPctValues(position) = cumPctValues(position) + (0.0# + cumPctValues(position - 1))
                     End If
