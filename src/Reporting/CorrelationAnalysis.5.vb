@@ -601,8 +601,8 @@ Partial Friend NotInheritable Class CorrelationAnalysis
                MatrixPrintHelpers.MapTriangularIndex(j, i, j5, i6)        'row = j
                MatrixPrintHelpers.MapTriangularIndex(j, i1, j8, i7)
                If n.NumObs(i, j) > 0 Then
-                  If n.NumObs(j, i1) > 0 Then
-                     If n.NumObs(i, i1) > 0 Then
+                  If n.NumObs(j, i1 + n.NumXVars) > 0 Then
+                     If n.NumObs(i, i1 + n.NumXVars) > 0 Then
                         i5 = i1 + n.NumXVars
                         MatrixPrintHelpers.MapTriangularIndex(j, i5, i9, h7)
                         i5 = i1 + n.NumXVars
