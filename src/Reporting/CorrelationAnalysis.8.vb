@@ -26,9 +26,9 @@ Partial Friend NotInheritable Class CorrelationAnalysis
                 End If
             Case 2
                 If corrMat.NumParVars = 0 Then
-                    source.SectionTitle2 = "Correlation Matrix (P)"
+                    source.SectionTitle2 = "Correlation Matrix (S)"
                 Else
-                    source.SectionTitle2 = "Partial Correlation Matrix (P)"
+                    source.SectionTitle2 = "Partial Correlation Matrix (S)"
                 End If
             Case 3
                 If corrMat.NumParVars = 0 Then
