@@ -69,6 +69,10 @@ Partial Friend NotInheritable Class CorrelationAnalysis2
 
         'These next several values are for the plot window
         CheckNumber(Panels(71).V(0), 0, 1, 0.0, 100.0, Range.Confidence, Priority)
+        If Priority > 0 Then
+            Footer = StringTable.ReadString(1327593)
+            GoTo ReportError
+        End If
         ' Turns the confidence percentage into a two-sided tail probability: 95 gives 0.05. Noise
         ' is then the normal quantile at 0.025, about 1.96 in absolute value.
         Range.Confidence = (100.0 - Range.Confidence) / 100.0
@@ -92,7 +96,7 @@ Partial Friend NotInheritable Class CorrelationAnalysis2
         CheckNumber(Panels(85).V(0), 1, 1, 0.0, 1.0, Range.Bound3, Selected)
 
         ' Priority and Selected are the range flags set by CheckNumber. A non-zero value means the
-        ' confidence, Bound2 or Bound3 entry was unreadable or out of range.
+        ' Bound2 or Bound3 entry was unreadable or out of range.
         If (Priority + Selected) > 0 Then
             Footer = StringTable.ReadString(1327593)
             GoTo ReportError
@@ -173,7 +177,7 @@ Partial Friend NotInheritable Class CorrelationAnalysis2
         Range.Batches = CInt(Panels(122).V(0))
         Range.Blocks = CInt(Panels(123).V(0))
         Range.Passes = CInt(Panels(124).V(0))
-        Range.Reps = CInt(Panels(19).V(0))
+        Range.Reps = CInt(Panels(130).V(0))
         Range.Trials = CInt(Panels(131).V(0))
 
         If Range.Burnin <> 0 Then
@@ -199,9 +203,11 @@ Partial Friend NotInheritable Class CorrelationAnalysis2
             ' instead.
             If Range.Kind2 = 0 Then
                 CheckNumber(Panels(126).V(0), 0, 1, 0.0, 1.0E+100, Range.Risk, Selected)
+                If Selected > 0 Then Footer = StringTable.ReadString(1327593) : GoTo ReportError
                 CheckNumber(Panels(127).V(0), 0, 1, 0.0, 1.0E+100, Range.PowerTarget, Selected)
                 CheckNumber(Panels(128).V(0), 0, 1, 0.0, 1.0E+100, Range.Cost, Selected)
                 CheckNumber(Panels(129).V(0), 0, 1, 0.0, 1.0E+100, Range.Gain, Selected)
+                If Selected > 0 Then Footer = StringTable.ReadString(1327593) : GoTo ReportError
 
                 ' Gain and Risk must differ by more than 1e-8.
                 If Math.Abs(Range.Gain - Range.Risk) < 0.00000001 Then
