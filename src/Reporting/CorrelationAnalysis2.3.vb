@@ -15,8 +15,8 @@ Partial Friend NotInheritable Class CorrelationAnalysis2
 		ReDim Range.GroupLabels(Range.NumRows)
 
 		For GridSpacing = 1 To Range.NumRows
-			' Cancellation is polled only when PointSize is a multiple of 50, not on every row.
-			If PointSize Mod 50 = 0 Then
+			' Cancellation is polled once every 50 rows, not on every row.
+			If GridSpacing Mod 50 = 0 Then
 				ChartHelpers.PollForCancel()
 			End If
 			If FilterEvaluator.CanShowRow(GridSpacing, True) Then
@@ -39,10 +39,10 @@ Partial Friend NotInheritable Class CorrelationAnalysis2
 				If Values(Range.ClassIndex).IsMissing Or [Step] = 1 Then
 					[Step] = 1
 				Else
-					' The class indicator is 1.0 when the IsNumeric result of the class cell
+					' The class indicator is 1.0 when the value of the class cell
 					' equals Caption, otherwise 0.0. It is stored as Increment and splits every
 					' later sum into two classes.
-					If IsNumeric(Items(Values(Range.ClassIndex).VarNo)) = Caption Then
+					If Items(Values(Range.ClassIndex).VarNo) = Caption Then
 						MinY = 1.0
 					Else
 						MinY = 0.0
@@ -125,6 +125,9 @@ Partial Friend NotInheritable Class CorrelationAnalysis2
 			' Groups are reordered here, so Position must be assigned after this call, in the loop
 			' below.
 			CellClassifier.ReorderStrings(Values(Range.GroupIndex).VarNo, Range.NumGroups, Range.GroupValues)
+			For Top = 1 To Range.NumGroups
+				Range.GroupLabels(Top) = ProcDataHelpers.FormatValue(Range.GroupValues(Top), Range.VarList(Range.GroupIndex))
+			Next Top
 			Range.ReportCount = Range.NumGroups
 		Else
 			Range.ReportCount = Range.NumVars
@@ -247,7 +250,7 @@ Partial Friend NotInheritable Class CorrelationAnalysis2
 						Else
 							Series(Index).CorrelationMatrix(Width, Gap) = Series(Index).CorrelationMatrix(Width, Gap) + Points(Left).Strength
 							If Width <> Gap Then
-								Series(Index).CovarianceMatrix(Gap, Width) = Series(Index).CovarianceMatrix(Width, Gap)
+								Series(Index).CorrelationMatrix(Gap, Width) = Series(Index).CorrelationMatrix(Width, Gap)
 							End If
 						End If
 					End If
@@ -322,6 +325,7 @@ Partial Friend NotInheritable Class CorrelationAnalysis2
 			Index = Points(Left).Position
 			For Width = 1 To Range.NumVars
 				For Gap = Width To Range.NumVars
+					If Points(Left).Scales(Width) = -1.7E+308 Or Points(Left).Scales(Gap) = -1.7E+308 Then Continue For
 					If Points(Left).Increment = 0.0 Then
 						Series(Index).PairCorrelations(Width, Gap).N = Series(Index).PairCorrelations(Width, Gap).N + Points(Left).Strength
 						Series(Index).PairCorrelations(Width, Gap).MeanX = Series(Index).PairCorrelations(Width, Gap).MeanX + Points(Left).Strength * Points(Left).Scales(Width)
@@ -356,6 +360,7 @@ Partial Friend NotInheritable Class CorrelationAnalysis2
 			Index = Points(Left).Position
 			For Width = 1 To Range.NumVars
 				For Gap = Width To Range.NumVars
+					If Points(Left).Scales(Width) = -1.7E+308 Or Points(Left).Scales(Gap) = -1.7E+308 Then Continue For
 					If Points(Left).Increment = 0.0 Then
 						With Series(Index).PairCorrelations(Width, Gap)
 							Gain = Points(Left).Scales(Width) - .MeanX
