@@ -12,6 +12,10 @@ Partial Friend NotInheritable Class CorrelationAnalyzer
         If Revision > Sequence Then
             Revision = Sequence
         End If
+        ' The chosen dimension count lies within the fitted range, so its solution is saved.
+        If Cell > Sequence Then
+            Cell = Sequence
+        End If
         Generation = Sequence
 
         StyleMapper.AppendLine(_panel.RichTextBox_Notes, StringTable.ReadString(1206298))
