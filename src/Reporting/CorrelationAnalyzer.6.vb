@@ -37,8 +37,8 @@ Private Sub BuildScatterPlots(ByRef wmf As RegressionModule.WmfNameType)
    ' element 0 is unused.
    For ColumnCount = 1 To Bin - 1
       For RowCount = ColumnCount + 1 To Bin
-         Prefix = StringTable.ReadString(862847) & Index
-         Source = StringTable.ReadString(862847) & Capacity
+         Prefix = StringTable.ReadString(862847) & RowCount
+         Source = StringTable.ReadString(862847) & ColumnCount
          ReDim Gains(_rowCount)
          ReDim Lengths(_rowCount)
          _pairLimit = _rowCount
