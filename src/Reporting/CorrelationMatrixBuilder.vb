@@ -361,6 +361,7 @@ Module CorrelationMatrixBuilder
                                         SetDerivParm(1, 1, pDiagI, 1.0, 1.0, varValue, .V(r, x))
                                         SetDerivParm(3, 1, pCorr, 1.0, dist, corrValue, .V(r, x))
                                         Call ApplyFormulaDerivatives(.V(r, x))
+                                        .V(x, r) = CType(.V(r, x).Clone, DerivativeConstants.MxM_ViiDetailType)
                                     Next x
                                 Next r
                             Else
