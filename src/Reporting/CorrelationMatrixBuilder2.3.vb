@@ -15,7 +15,7 @@ Partial Friend NotInheritable Class CorrelationMatrixBuilder2
         ReDim _plotStyle.GroupNames(_plotStyle.RowCount)
         ReDim _plotStyle.GroupLabels(_plotStyle.RowCount)
         For _rightEdge = 1 To _plotStyle.RowCount
-            If (_topEdge Mod 50) = 0 Then
+            If (_rightEdge Mod 50) = 0 Then
                 Call ChartHelpers.PollForCancel()
             End If
             If FilterEvaluator.CanShowRow(_rightEdge, True) Then
@@ -49,7 +49,7 @@ Partial Friend NotInheritable Class CorrelationMatrixBuilder2
                     _endIndex = 1
                 Else
 
-                    If IsNumeric(_results(_values(_plotStyle.TreatmentColumn).VarNo)) = _label Then
+                    If _results(_values(_plotStyle.TreatmentColumn).VarNo) = _label Then
                         _offsetX = 1.0#
                     Else
                         _offsetX = 0.0#
@@ -161,6 +161,9 @@ Partial Friend NotInheritable Class CorrelationMatrixBuilder2
             ' from the first pass. The mapping loop below looks each case up by name again, after
             ' the reorder.
             Call CellClassifier.ReorderStrings(_values(_plotStyle.GroupColumn).VarNo, _plotStyle.GroupCount, _plotStyle.GroupNames)
+            For _mode = 1 To _plotStyle.GroupCount
+                _plotStyle.GroupLabels(_mode) = ProcDataHelpers.FormatValue(_plotStyle.GroupNames(_mode), _plotStyle.Variables(_plotStyle.GroupColumn))
+            Next _mode
             _plotStyle.ReportGroupCount = _plotStyle.GroupCount
         Else
             ' Without groups, the report count follows the number of responses.
@@ -385,7 +388,9 @@ Partial Friend NotInheritable Class CorrelationMatrixBuilder2
             _startIndex = _gridCells(_step).Position
             For _precision = 1 To _plotStyle.ResponseCount
                 For _phase = _precision To _plotStyle.ResponseCount
-                    If (_gridCells(_step).Increment = 0.0#) Then
+                    If (_gridCells(_step).Scales(_precision) = -1.7E+308) Or (_gridCells(_step).Scales(_phase) = -1.7E+308) Then
+                        ' A pair with a missing response adds nothing.
+                    ElseIf (_gridCells(_step).Increment = 0.0#) Then
                         _pointSeries(_startIndex).PairCorrelations(_precision, _phase).N = _pointSeries(_startIndex).PairCorrelations(_precision, _phase).N + _gridCells(_step).Strength
                         _pointSeries(_startIndex).PairCorrelations(_precision, _phase).MeanX = _pointSeries(_startIndex).PairCorrelations(_precision, _phase).MeanX + _gridCells(_step).Strength * _gridCells(_step).Scales(_precision)
                         _pointSeries(_startIndex).PairCorrelations(_precision, _phase).MeanY = _pointSeries(_startIndex).PairCorrelations(_precision, _phase).MeanY + _gridCells(_step).Strength * _gridCells(_step).Scales(_phase)
@@ -423,7 +428,9 @@ Partial Friend NotInheritable Class CorrelationMatrixBuilder2
             _startIndex = _gridCells(_step).Position
             For _precision = 1 To _plotStyle.ResponseCount
                 For _phase = _precision To _plotStyle.ResponseCount
-                    If _gridCells(_step).Increment = 0.0# Then
+                    If (_gridCells(_step).Scales(_precision) = -1.7E+308) Or (_gridCells(_step).Scales(_phase) = -1.7E+308) Then
+                        ' A pair with a missing response adds nothing.
+                    ElseIf _gridCells(_step).Increment = 0.0# Then
                         With _pointSeries(_startIndex).PairCorrelations(_precision, _phase)
                             _ratio = _gridCells(_step).Scales(_precision) - .MeanX
                             _tolerance = _gridCells(_step).Scales(_phase) - .MeanY
