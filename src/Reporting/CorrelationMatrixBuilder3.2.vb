@@ -241,7 +241,7 @@ Partial Friend NotInheritable Class CorrelationMatrixBuilder3
         _plotArea.Batches = _panelObjects(122).V(0)
         _plotArea.Blocks = _panelObjects(123).V(0)
         _plotArea.Passes = _panelObjects(124).V(0)
-        _plotArea.Reps = _panelObjects(19).V(0)
+        _plotArea.Reps = _panelObjects(130).V(0)
         _plotArea.Trials = _panelObjects(131).V(0)
 
         If _plotArea.Burnin Then
@@ -303,7 +303,7 @@ Partial Friend NotInheritable Class CorrelationMatrixBuilder3
         If _plotArea.ShowCov < 2 Then
             _header = StringTable.ReadString(1360710)
             GoTo L3
-        ElseIf _plotArea.ShowCov = 1 Then
+        ElseIf _plotArea.ShowCov >= 2 Then
             ReDim _plotArea.Covariates(1)
             Call ProcDataHelpers.InitializeFactors(_panelObjects(5).V(0), 0, 0, _plotArea.ShowEigen, _plotArea.Covariates)
             If _plotArea.ShowEigen >= 1 Then
