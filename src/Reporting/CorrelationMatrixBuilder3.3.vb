@@ -20,7 +20,7 @@ Partial Friend NotInheritable Class CorrelationMatrixBuilder3
         ReDim _plotArea.GroupLabels(_plotArea.NumRows)
         For _labelHeight = 1 To _plotArea.NumRows
 
-            If _labelWidth Mod 50 = 0 Then
+            If _labelHeight Mod 50 = 0 Then
                 ChartHelpers.PollForCancel()
             End If
 
@@ -168,6 +168,9 @@ Partial Friend NotInheritable Class CorrelationMatrixBuilder3
             ' Reordering GroupValues changes the group indices seen during loading. That is why
             ' each observation's Position is looked up again below from its stored key.
             Call CellClassifier.ReorderStrings(_values(_plotArea.GroupVarIndex).VarNo, _plotArea.NumGroups, _plotArea.GroupValues)
+            For _rotation = 1 To _plotArea.NumGroups
+                _plotArea.GroupLabels(_rotation) = ProcDataHelpers.FormatValue(_plotArea.GroupValues(_rotation), _plotArea.Vars(_plotArea.GroupVarIndex))
+            Next _rotation
             _plotArea.NumOutputs = _plotArea.NumGroups
         Else
             _plotArea.NumOutputs = _plotArea.NumResponses
@@ -320,7 +323,7 @@ Partial Friend NotInheritable Class CorrelationMatrixBuilder3
                         Else
                             _dataPoints(_startX).CorrelationMatrix(_dpi, _margin) = _dataPoints(_startX).CorrelationMatrix(_dpi, _margin) + _axisTicks(_precision).Strength
                             If _dpi <> _margin Then
-                                _dataPoints(_startX).CovarianceMatrix(_margin, _dpi) = _dataPoints(_startX).CovarianceMatrix(_dpi, _margin)
+                                _dataPoints(_startX).CorrelationMatrix(_margin, _dpi) = _dataPoints(_startX).CorrelationMatrix(_dpi, _margin)
                             End If
 
                         End If
@@ -410,7 +413,9 @@ Partial Friend NotInheritable Class CorrelationMatrixBuilder3
             For _dpi = 1 To _plotArea.NumResponses
                 For _margin = _dpi To _plotArea.NumResponses
                     With _dataPoints(_startX)
-                        If _axisTicks(_precision).Increment = 0.0# Then
+                        If _axisTicks(_precision).Scales(_dpi) = -1.7E+308 Or _axisTicks(_precision).Scales(_margin) = -1.7E+308 Then
+                            ' A pair with a -1.7E+308 value is left out of the pair statistics.
+                        ElseIf _axisTicks(_precision).Increment = 0.0# Then
                             ' State-0 rows accumulate into PairCorrelations and state-1 rows into
                             ' PairCovariances. N is the summed Strength, and the means are divided
                             ' out in the next loop only when N is above 0.
@@ -451,7 +456,9 @@ Partial Friend NotInheritable Class CorrelationMatrixBuilder3
             _startX = _axisTicks(_precision).Position
             For _dpi = 1 To _plotArea.NumResponses
                 For _margin = _dpi To _plotArea.NumResponses
-                    If (_axisTicks(_precision).Increment = 0.0#) Then
+                    If _axisTicks(_precision).Scales(_dpi) = -1.7E+308 Or _axisTicks(_precision).Scales(_margin) = -1.7E+308 Then
+                        ' A pair with a -1.7E+308 value is left out of the pair statistics.
+                    ElseIf (_axisTicks(_precision).Increment = 0.0#) Then
                         _ratioX = _axisTicks(_precision).Scales(_dpi) - _dataPoints(_startX).PairCorrelations(_dpi, _margin).MeanX
                         _weight = _axisTicks(_precision).Scales(_margin) - _dataPoints(_startX).PairCorrelations(_dpi, _margin).MeanY
                         _dataPoints(_startX).PairCorrelations(_dpi, _margin).SDX = _dataPoints(_startX).PairCorrelations(_dpi, _margin).SDX + _ratioX * _ratioX * _axisTicks(_precision).Strength
