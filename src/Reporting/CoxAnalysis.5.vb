@@ -32,7 +32,7 @@ Namespace Reporting
                     Next
                 Case 1
                     For K = 1 To CoxReg.NumActiveXs
-                        CoxReg.B(K) = 0.01
+                        CoxReg.B(K) = 0.3
                     Next
                 Case 2
                     For K = 1 To CoxReg.NumActiveXs
