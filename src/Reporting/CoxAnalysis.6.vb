@@ -48,6 +48,7 @@ Namespace Reporting
                         ExpDiffRatio = 1.0 - DistributionFunctions.ChiSquareCdf(ChiSquareStat, DfCount)
                         ReportCells(5) = ListSamples.FormatNumberValue(ChiSquareStat, FormatStrings(3))
                         ReportCells(6) = ListSamples.FormatNumberValue(ExpDiffRatio, FormatStrings(5))
+                        ImprovementRatio = 0.0
                         ReportCells(7) = ListSamples.FormatNumberValue(Dataset.Scale - ImprovementRatio, FormatStrings(13))
                     ElseIf d = Dataset.ModelKind.NumTerms + 1 Then
                         ' full model row
@@ -65,6 +66,7 @@ Namespace Reporting
                         Else
                             ImprovementRatio = 0.0
                         End If
+                        ReportCells(7) = ListSamples.FormatNumberValue(Dataset.Scale - ImprovementRatio, FormatStrings(13))
                     Else
                         ' model without the term
                         DfCount = Dataset.ModelKind.Terms(d).NumDF
