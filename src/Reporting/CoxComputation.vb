@@ -245,7 +245,7 @@ Namespace Reporting
                     If (Mc.Timeout <> 0) And (Md.NumActiveXs = 0) Then Return
 
                     ' Store log-likelihood of the first iteration
-                    If (Md.Iterations = 1) Then Md.LogLike0 = Md.LogLike
+                    If (Md.Iterations = 1) AndAlso (Code = 0) Then Md.LogLike0 = Md.LogLike
 
                     ' Compute Variance
                     ReDim Md.Var(Md.NumActiveXs, Md.NumActiveXs)
