@@ -64,13 +64,15 @@ Partial Friend NotInheritable Class CrosstabBuilder
         ReDim rowLabels(OutRows)
         ReDim columnLabels(OutColumns)
 
-        For RowIndex = StartRowOut To OutRows
+        plotRow = 0
+        For RowIndex = StartCol To OutRows
+            plotRow = plotRow + 1
             ' When the grouping column holds a value, the row label joins it and the level text
             ' with the separator string.
             If OutputGrid(0, RowIndex) IsNot Nothing Then
-                rowLabels(RowIndex) = Trim(OutputGrid(0, RowIndex) & StringTable.ReadString(50523) & OutputGrid(1, RowIndex))
+                rowLabels(plotRow) = Trim(OutputGrid(0, RowIndex) & StringTable.ReadString(50523) & OutputGrid(1, RowIndex))
             Else
-                rowLabels(RowIndex) = OutputGrid(1, RowIndex)
+                rowLabels(plotRow) = OutputGrid(1, RowIndex)
             End If
         Next
         ItemCounter = 0
