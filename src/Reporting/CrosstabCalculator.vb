@@ -637,12 +637,17 @@ Friend Module CrosstabCalculator
                         End Select
                     Else
                         ' Without a column factor there are no labels, so only Label and Frequency
-                        ' are handled here.
+                        ' sort here; other keys keep the drawn order.
                         Select Case state.SortKey
                             Case SortMode.Label
                                 ArraySorter.RankObjectCore(1, state.BreakCounts(brk), rowIds, order, Values.DataKind.Primary)
                             Case SortMode.Frequency
                                 ArraySorter.RankByTwoObjectKeys(_SortOrder.Ascending, _SortOrder.Ascending, 1, state.BreakCounts(brk), rowValues, rowIds, order)
+                            Case Else
+                                ReDim order(state.BreakCounts(brk))
+                                For k = 1 To state.BreakCounts(brk)
+                                    order(k) = k
+                                Next k
                         End Select
                     End If
                 Else
