@@ -366,7 +366,7 @@ ZeroWidth:
             Dim iteration As Integer
             Dim k As Integer
             Dim dataIndex As Integer
-            Dim result As Double
+            Dim result As Double = -1.7E+308
 
             If loess.N > 0 Then
                 ReDim distances(loess.N)
@@ -556,7 +556,7 @@ ZeroWidth:
                         index = indices(k)
                         w = weights(k)
                         xv = xs(index) - meanX
-                        v = xv * xv - meanX2
+                        v = xs(index) * xs(index) - meanX2
                         yv = ys(index) - meanY
                         suu = suu + (w * xv * xv)
                         suv = suv + (w * xv * v)
@@ -583,8 +583,8 @@ ZeroWidth:
                             End If
                         End If
                     Else
-                        b = ((svv * suy) + (suv * svy)) / det
-                        c = ((suv * suy) + (suu * svy)) / det
+                        b = ((svv * suy) - (suv * svy)) / det
+                        c = ((suu * svy) - (suv * suy)) / det
                         a = meanY - (b * meanX) - (c * meanX2)
                     End If
                 End If
@@ -719,10 +719,10 @@ ZeroWidth:
             Dim k As Integer
 
             windowSize = sampleSize
-            ' A sampleSize over 10000 is replaced by sampleSize / 10000, for example 50000 gives a
-            ' window of 5.
+            ' A sampleSize over 10000 is divided by 10000 until it is at most 10000, for example
+            ' 50000 gives a window of 5.
             Do While windowSize > 10000
-                windowSize = Int(sampleSize / 10000.0#)
+                windowSize = Int(windowSize / 10000.0#)
             Loop
 
             'make sure the window holds at least 2 samples
