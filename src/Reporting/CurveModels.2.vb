@@ -209,6 +209,7 @@ L0:
                         ' capped at 1.7E+308 so the division cannot overflow. Example: FBeta 1,
                         ' LBnd 0 and T -4 give 0.25, so the step lands exactly on the lower bound.
                         For j = 1 To FG.NumParms
+                            LOld = StepSize
                             If FG.T(j) < 0 Then
                                 absNum = System.Math.Abs(FG.LBnd(j) - FG.FBeta(j))
                                 absDen = System.Math.Abs(FG.T(j))
@@ -560,7 +561,7 @@ L0:
 
                     T1 = FitRoutines.BackTransformY(FC.FPT.YTransNo, .YTran)
                     If T1 <> -1.7E+308 Then
-                        .ResidRaw = .ResidRaw - T1
+                        .ResidRaw = T1 - .ResidRaw
                     Else
                         .ResidRaw = -1.7E+308
                     End If
@@ -568,7 +569,7 @@ L0:
             End If
 
             If FC.StorePred = 1 Then
-                .PredVal = T1
+                .PredVal = FitRoutines.BackTransformY(FC.FPT.YTransNo, t2)
             End If
 
         End With
@@ -595,10 +596,6 @@ L0:
             sp.Yhat = Tpnt
             Xhat = FitRoutines.BackTransformY(FC.FPT.XTransNo, FG.D(j).XTran)
 
-            If FC.Bias Then
-                sp.Yhat = FitRoutines.ApplyBiasTransform(FC.FPT.YTransNo, sp.Yhat, FG.Sgm2, FG.LogSgm2)
-            End If
-
             If sp.Yhat <> -1.7E+308 Then
                 LC1 = FG.TV * SE
                 sp.UCL = sp.Yhat + LC1
@@ -610,6 +607,7 @@ L0:
                 sp.UCL = FitRoutines.BackTransformY(FC.FPT.YTransNo, sp.UCL)
 
                 If FC.Bias Then
+                    sp.Yhat = FitRoutines.ApplyBiasTransform(FC.FPT.YTransNo, sp.Yhat, FG.Sgm2, FG.LogSgm2)
                     sp.LCL = FitRoutines.ApplyBiasTransform(FC.FPT.YTransNo, sp.LCL, FG.Sgm2, FG.LogSgm2)
                     sp.UCL = FitRoutines.ApplyBiasTransform(FC.FPT.YTransNo, sp.UCL, FG.Sgm2, FG.LogSgm2)
                 End If
