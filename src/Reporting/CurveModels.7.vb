@@ -451,8 +451,8 @@ Partial Module CurveModels
         Dim j As Integer
 
         Data.FVal = -1.7E+308
-        Data.LCL = -1.7E+308
-        Data.UCL = -1.7E+308
+        Data.LPL = -1.7E+308
+        Data.UPL = -1.7E+308
         '
         If Data.XTran = -1.7E+308 Then
             Exit Sub
