@@ -63,7 +63,7 @@ Partial Module CurveModels
                             End If
                         Next k
                         If a2 = 0 Then
-                            If System.Math.Abs(s1) > 0.0# Then
+                            If System.Math.Abs(S) > 0.0# Then
                                 Res = TempFitSum / S
                                 ' Tv is overwritten, so the caller gets the shifted value on the
                                 ' transformed scale, not the fitted one.
@@ -85,8 +85,8 @@ Partial Module CurveModels
         Dim LplIn, UplIn, Rv1, Tv1 As Double
 
         FDT.FVal = -1.7E+308
-        FDT.LCL = -1.7E+308
-        FDT.UCL = -1.7E+308
+        FDT.LPL = -1.7E+308
+        FDT.UPL = -1.7E+308
         If FDT.XTran = -1.7E+308 Then Exit Sub
 
         ComputeYValues(FDT.XTran, 0.0#, Fit, FDT.YRaw, FDT.YTran)
@@ -300,8 +300,8 @@ Partial Module CurveModels
 
 
         FDT.FVal = -1.7E+308
-        FDT.LCL = -1.7E+308
-        FDT.UCL = -1.7E+308
+        FDT.LPL = -1.7E+308
+        FDT.UPL = -1.7E+308
         If FDT.XTran = -1.7E+308 Then Exit Sub
 
         FDT.YTran = EvaluateModel(FDT.XTran, Fit.FPT.NumParms, Fit.FPT.MaxPower, Fit.FPT.Model1, Fit.FPT.Beta, Fit.FPT.Inn, Fit.FPT.Add, Fit.FPT.Mult)
