@@ -33,9 +33,10 @@ Partial Module CurveModels
                     ' The operator works on the values already pushed and may move stackPos.
                     FitRoutines.ApplyOperation(operation, stackPos, group.U.Value, errorCode)
                     If errorCode <> 0 Then
-                        ' On an evaluation error the result argument is left untouched; only
-                        ' FormError reports the failure.
+                        ' On an evaluation error the result is set to the missing-value marker
+                        ' and FormError reports the failure.
                         group.FormError = StringTable.ReadString(963556)
+                        result = -1.7E+308
                         Return
                     End If
                 Case 4
@@ -164,8 +165,9 @@ Partial Module CurveModels
                 result = -1.7E+308
             End If
         Case 13
-            If xValue <> -1.7E+308 Then
-                result = System.Math.Exp(group.Beta(1) * (xValue - group.Beta(2)))
+            expArg = group.Beta(1) * (xValue - group.Beta(2))
+            If xValue <> -1.7E+308 And expArg < 100 Then
+                result = System.Math.Exp(expArg)
             Else
                 result = -1.7E+308
             End If
@@ -201,17 +203,17 @@ Partial Module CurveModels
         Case 17
             result = group.Beta(1) * System.Math.Exp(-System.Math.Exp(-group.Beta(2) * (xValue - group.Beta(3))))
         Case 18
-            xValue = group.Beta(3) * System.Math.Abs(xValue)
-            If xValue > 0 Then
-                result = xValue ^ group.Beta(4)
+            work = group.Beta(3) * System.Math.Abs(xValue)
+            If work > 0 Then
+                result = work ^ group.Beta(4)
                 result = group.Beta(1) - (group.Beta(1) - group.Beta(2)) * System.Math.Exp(-result)
             Else
                 result = -1.7E+308
             End If
         Case 19
-            xValue = group.Beta(3) * System.Math.Abs(xValue)
-            If xValue > 0 Then
-                result = 1 + xValue ^ group.Beta(4)
+            work = group.Beta(3) * System.Math.Abs(xValue)
+            If work > 0 Then
+                result = 1 + work ^ group.Beta(4)
                 result = group.Beta(1) - (group.Beta(1) - group.Beta(2)) / result
             Else
                 result = -1.7E+308
@@ -691,7 +693,7 @@ StartNM:
                         End If
                         stepRatio = stepRatio * System.Math.Sign(group.T(param)) * System.Math.Sign(group.UBnd(param) - group.FBeta(param))
                     End If
-                    If stepScale >= stepRatio Then
+                    If group.T(param) <> 0 AndAlso stepScale >= stepRatio Then
                         stepScale = stepRatio
                     End If
                 Next param
