@@ -166,6 +166,7 @@ Friend NotInheritable Class CutUndoAction
                    Me.savedText, False)
             End If
         Else
+            AppHost.ActiveDataFactory.GetActiveForm().AddNoteSelection = False
             Return False
         End If
         If Me.isMainSheet Then
