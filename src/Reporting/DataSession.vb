@@ -126,6 +126,7 @@ Friend NotInheritable Class DataSession
                 IsOpen = False
 			Catch ex As Exception
 				IsOpen = False
+				Return False
 			End Try
 		End If
 		Return Not IsOpen
@@ -639,7 +640,7 @@ Friend NotInheritable Class DataSession
                 var = objStream.Deserialize(bfs)
             Catch ex As System.Exception
                 Dim retvalue As Boolean = Me.Close
-                Err.Raise(Err.Number)
+                Throw
             End Try
         End If
     End Sub
@@ -657,7 +658,7 @@ Friend NotInheritable Class DataSession
             Catch ex As System.Exception
                 Dim retvalue As MsgBoxResult = MsgBox(StringTable.ReadString(517211))
                 Dim retvalue2 As Boolean = Me.Close
-                Err.Raise(Err.Number)
+                Throw
             End Try
         End If
     End Sub
