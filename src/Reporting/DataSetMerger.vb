@@ -213,8 +213,8 @@ Namespace Reporting
             PrimaryUse(NewPrimary.Weight + j) = UCase(StringTable.ReadString(2922) & j)
           Next
           For j As Integer = NewSecondary.Ordinal To 1 Step -1
-            ProcDataHelpers.MakeUniqueName(NewSecondary.Variables(j).Name, j, False, NewPrimary.Weight + NewSecondary.Ordinal, PrimaryUse, False)
-            PrimaryUse(j) = UCase(NewSecondary.Variables(j).Name)
+            ProcDataHelpers.MakeUniqueName(NewSecondary.Variables(j).Name, NewPrimary.Weight + j, False, NewPrimary.Weight + NewSecondary.Ordinal, PrimaryUse, False)
+            PrimaryUse(NewPrimary.Weight + j) = UCase(NewSecondary.Variables(j).Name)
           Next
           For j As Integer = 1 To NewSecondary.Ordinal
             For k As Integer = 1 To NewSecondary.Ordinal
@@ -398,6 +398,7 @@ ErrorTrap:
                     If UCase(LabelText) = UCase(Secondary.Location.Lists(j).Name) Then
                       ' Primary.Weight + k is the combined column of secondary variable k.
                       Combined.Variables(Primary.Weight + k).ValueLabel = StringTable.ReadString(387714) & NewName & StringTable.ReadString(37224)
+                      Secondary.Variables(k).ValueLabel = Combined.Variables(Primary.Weight + k).ValueLabel
                     End If
                   End If
                 End If
@@ -435,7 +436,7 @@ ErrorTrap:
         ' result is non-empty.
         FilterInfo.AdvancedFilter = Primary.Comment
         If FilterInfo.AdvancedFilter <> "" Then
-          FilterInfo.AdvancedFilter = FilterInfo.AdvancedFilter & Values.SecondaryText & Secondary.Comment
+          If Secondary.Comment <> "" Then FilterInfo.AdvancedFilter = FilterInfo.AdvancedFilter & Values.SecondaryText & Secondary.Comment
         Else
           FilterInfo.AdvancedFilter = Secondary.Comment
         End If
