@@ -171,6 +171,7 @@ Module DemingJackknife
                         ComputeGroupEstimates(PlotIndex, RegTemp, i)
 
                     Case RegressionTypes.RegressionKind.Weighted
+                        RegTemp.Group(PlotIndex).Iters = 0
                         RunIterativeFit(PlotIndex, RegTemp, i)
 
                 End Select
