@@ -266,7 +266,7 @@ Namespace Reporting
             StyleMapper.AppendLine(_parentPanel.RichTextBox_Notes, NoteText)
             For J = 1 To _regressionSettings.NumGroupingLevels
                 If _regressionSettings.NumGroupingLevels > 1 Then
-                    NoteText = NoteText & StringTable.ReadString(1029936) & J
+                    NoteText = StringTable.ReadString(1029936) & J
                     StyleMapper.AppendLine(_parentPanel.RichTextBox_Notes, NoteText)
                 End If
                 With _regressionSettings.Group(J)
