@@ -201,7 +201,7 @@ Module DendroLayout
             If (g.GL.ShowLabels <> 0) And (g.GL.LabelLocation = 1) Then  ' On Top of scheme
                 g.Meta.AxisLoc(iDim1) += g.GL.MarginTickLabels
                 i2 += g.GL.MarginTickLabels
-                g.GL.LabelLeft = g.Meta.AxisLoc(iDim1)
+                g.GL.LabelLeft = i2
                 g.Meta.AxisLoc(iDim1) += iLabHt
                 i2 += iLabHt
             End If
@@ -211,7 +211,7 @@ Module DendroLayout
             If (g.GL.ShowLabels <> 0) Then
                 If (g.GL.LabelLocation = 2 Or g.GL.LabelLocation = 0) Then
                     g.Meta.AxisLoc(iDim1) += g.GL.MarginTickLabels
-                    g.GL.LabelLeft = g.Meta.AxisLoc(iDim1)
+                    g.GL.LabelLeft = i2 + g.GL.MarginTickLabels
                     g.Meta.AxisLoc(iDim1) += iLabHt
                     i2 += g.GL.MarginTickLabels + iLabHt
                 End If
@@ -235,7 +235,6 @@ Module DendroLayout
                     i2 += g.Legend.Margin(iDim0)
                     g.Legend.Top = i2
                     i2 += (g.Legend.Height + g.Legend.Margin(iDim1))
-                    i4 += g.Legend.Margin(iDim0) + g.Legend.Height + g.Legend.Margin(iDim1)
             End Select
         End If
 
