@@ -62,7 +62,7 @@ Partial Friend NotInheritable Class DesignBuilder
 
                     ' Only the upper triangle of the symmetric block past MatrixSize is stored,
                     ' since ColumnCounter starts at Offset.
-                    Tensor(MatchCount, LayerIndexD, LayerIndexC) = _matrixB(_intValue75, _intValue74)
+                    Tensor(EntryCount, LayerIndexD, LayerIndexC) = _matrixB(_intValue75, _intValue74)
 
                 Next
 
