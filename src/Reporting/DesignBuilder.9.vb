@@ -115,8 +115,9 @@ Namespace Reporting
                 End If
             Next
 
-            ' If no row was accepted, the method exits here without setting _errorMessage.
+            ' If no row was accepted, the method sets _errorMessage and exits here.
             If Config.Height < 1 Then
+                _errorMessage = _messages(17)
                 Exit Sub
             End If
 
