@@ -1436,7 +1436,7 @@ Exit_Function:
                 position = -1
                 Exit Function
             End If
-            If Len(bases(baseCount)) = 0 Or Len(bases(baseCount)) = 0 Then
+            If Len(bases(1)) = 0 Or Len(bases(baseCount)) = 0 Then
                 errorMessage = StringTable.ReadString(1061715)
                 position = -1
                 Exit Function
