@@ -78,8 +78,12 @@ Partial Friend NotInheritable Class DiagnosticAccuracyModel
 
       ' Overall percent correct is the summed diagonal over the total count in Offsets(0). For
       ' example, diagonals of 40 and 35 with a total of 100 give 75.
-      _rowValues(3) = _
-          ListSamples.FormatNumberValue((100 * VarianceValue / PrimaryCurve.Offsets(0)), NoteText) & StringTable.ReadString(29421)
+      If PrimaryCurve.Offsets(0) > 0 Then
+        _rowValues(3) = _
+            ListSamples.FormatNumberValue((100 * VarianceValue / PrimaryCurve.Offsets(0)), NoteText) & StringTable.ReadString(29421)
+      Else
+        _rowValues(3) = ""
+      End If
 
       AutoReportModule.AppendValues _
         (StringTable.ReadString(525888), 0, PrimaryCurve.Offsets(0), 0, PrimaryCurve.ResultIndexes(0), 0, "", 0, "", 0, "", 0, _
