@@ -401,7 +401,7 @@ Friend Module DifferenceLimits
             ' Only these exact codes get the final clamp: method 0 clamps itself, and 103 and 203
             ' pass through unchanged here. Equal limits are split by moving Upper to just under 1.
             Case 1, 2, 3, 4, 9
-                If (ConLim.Lower = ConLim.Upper) Then
+                If (ConLim.Lower <> -1.7E+308 And ConLim.Lower = ConLim.Upper) Then
                     ConLim.Upper = 0.9999999999
                 End If
                 If (ConLim.Lower <> -1.7E+308 And ConLim.Lower < -1.0#) Then
