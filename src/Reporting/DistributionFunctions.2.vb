@@ -547,6 +547,9 @@ Partial Module DistributionFunctions
                     End If
                 Else
                     lambda = 0.0
+                    logLambda = Log(lambda)
+                    logP = Log(0.5)
+                    logQ = Log(0.0)
                     p = 0.5 * Exp(0.0)
                     q = 0.0
                 End If
