@@ -243,7 +243,7 @@ DU_10:
             offset = -offset
             position = midPoint + offset
             term = 0
-            If previousTerm <= outerCutoff Or outerIndex > outerMin Then GoTo DI_4
+            If previousTerm <= outerCutoff And outerIndex > outerMin Then GoTo DI_4
             logDensity = logScale - position * position * 0.5
             upperTail = 1 - NormalCdf(position)
             difference = 1 - NormalCdf(position - rangeValue) - upperTail
