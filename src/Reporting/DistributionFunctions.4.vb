@@ -178,7 +178,7 @@ Partial Module DistributionFunctions
 
             'critical values for each probability
             For index = 1 To 11
-                tValues(index) = ratios(index) * Math.Sqrt(2) * ComputeQuantile(1 - probabilities(index), degreesOfFreedom)
+                tValues(index) = ratios(index) * Math.Sqrt(2) * ComputeQuantile(1 - probabilities(index) / 2, degreesOfFreedom)
                 If qValue > tValues(index) Then bestIndex = index
             Next index
 
