@@ -355,7 +355,7 @@ Namespace Reporting
                 logX = -100
             End If
 
-            z = (logX - logMean) / logScale
+            z = (logX - logMean) / System.Math.Sqrt(logScale)
 
             LogNormalProbability = NormalCdf(z)
 
