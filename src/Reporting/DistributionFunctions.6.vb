@@ -77,6 +77,7 @@ Partial Module DistributionFunctions
 
 		If (x = -1.7E+308) Then
 			ComputeByMode = 1
+			Exit Function
 		End If
 
 		If (mode = 0) Then
@@ -484,7 +485,7 @@ Partial Module DistributionFunctions
 
 Legeng:
 		If (fraction < 0) Then fraction = 0
-		If (fraction > 1) Then fraction = 0
+		If (fraction > 1) Then fraction = 1
 
 		ComputeCircularFraction = fraction
 
