@@ -140,7 +140,7 @@ Module DistributionModule
                 ReDim terms(nDist)
                 For i = 1 To nDist
                     With data.Comp(comp).Dist(i)
-                        ' For the weighted index the value is the expected index: each index j
+                        ' For the weighted index the value is Coef times the expected index: each index j
                         ' times its share of the weight total. Example: weights 1 and 3 give (1*1
                         ' + 2*3)/4 = 1.75. An all-zero list uses a total of 1, so the result is 0
                         ' rather than a division by zero.
@@ -154,6 +154,7 @@ Module DistributionModule
                             For j = 1 To .NParms
                                 values(i) = values(i) + Abs(.Parms(j).D) * j / total
                             Next j
+                            values(i) = .Coef * values(i)
                         Else
                             ' Every other family contributes its first parameter times Coef.
                             values(i) = .Parms(1).D
@@ -419,7 +420,7 @@ Module DistributionModule
         Dim t As Double = s - 0.5
         y = CauchyDistribution.W - t * t
         If (y > 0) Then
-            z = t * (CauchyDistribution.Ac / y + CauchyDistribution.B)
+            z = t * (CauchyDistribution.Ac / y + CauchyDistribution.BC)
         Else
             Do
                 s = TextBuilder.NextUniform()
@@ -845,7 +846,8 @@ Module DistributionModule
     ''' <summary>
     ''' Picks a component by cumulative Prob and samples each of its distributions times Coef. It
     ''' then combines them into terms and applies the Force transforms. Prob should sum to 1, as
-    ''' NormalizeWeights leaves it. If no component is picked, the result is 0.
+    ''' NormalizeWeights leaves it. If no earlier component is picked, the last one is used; with
+    ''' no components the result is 0.
     ''' </summary>
     Function SampleDataValue(ByRef data As Distributions.SimDataType) As Double
         Dim comp, i, k, nDist As Integer
@@ -861,7 +863,7 @@ Module DistributionModule
 
         For comp = 1 To data.NComps
             cumulative = cumulative + data.Comp(comp).Prob
-            If ((cumulative > draw) Or (i = data.NComps)) Then
+            If ((cumulative > draw) Or (comp = data.NComps)) Then
                 nDist = data.Comp(comp).NDist
                 ReDim values(nDist)
                 ReDim terms(nDist)
@@ -982,7 +984,7 @@ Module DistributionModule
                         value = TextBuilder.NextUniform() * 6.0# - 3.0#
                         u = TextBuilder.NextUniform()
                         r = Abs(value)
-                        x = 6.63133333333333 * (2.0# - r) ^ 2.0#
+                        x = 6.63133333333333 * (3.0# - r) ^ 2.0#
                         bound = 0
                         If (r < inner) Then bound = 6.04328099999999 * (inner - r)
                         If (r < 1.0#) Then bound = bound + 13.2626678888889 * (3.0# - r * r) - x
