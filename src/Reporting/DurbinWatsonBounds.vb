@@ -117,7 +117,7 @@ Module DurbinWatsonBounds
 			TraceFirst += FirstDiffProd(I, I)
 			TraceSecond += SecondDiffProd(I, I)
 			For J = 1 To k
-				SumSquares += FirstDiffProd(I, J) ^ 2
+				SumSquares += FirstDiffProd(I, J) * FirstDiffProd(J, I)
 			Next
 		Next
 
