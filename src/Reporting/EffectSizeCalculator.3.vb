@@ -260,12 +260,12 @@ Namespace Reporting
                                 ' for each sample; for example, r 0.5, SDs 2 and 3, n 10 give 0.3.
                                 covMean = corr1 * sd1a * sd1b / n1 + corr2 * sd2a * sd2b / n2
                                 If n1 > 1 Then
-                                    covSd1 = 2 * corr1 * sd1a * sd1a * sd1b * sd1b / (n1 - 1)
+                                    covSd1 = 2 * corr1 * corr1 * sd1a * sd1a * sd1b * sd1b / (n1 - 1)
                                 Else
                                     covSd1 = 0
                                 End If
                                 If n2 > 1 Then
-                                    covSd2 = 2 * corr2 * sd2a * sd2a * sd2b * sd2b / (n2 - 1)
+                                    covSd2 = 2 * corr2 * corr2 * sd2a * sd2a * sd2b * sd2b / (n2 - 1)
                                 Else
                                     covSd2 = 0
                                 End If
