@@ -325,7 +325,11 @@ Partial Module EffectSizeCalculator
 		End If
 		' Spread is overwritten with the observed class-1 share of the total weight. The caller
 		' must set Lower and Upper beforehand, because they are only read here.
-		MLRow.Spread = (MLRow.Estimate + MLRow.ScaleFactor) / (MLRow.Estimate + MLRow.ScaleFactor + MLRow.Offset + MLRow.Skewness)
+		If (MLRow.Estimate + MLRow.ScaleFactor + MLRow.Offset + MLRow.Skewness > 0) Then
+			MLRow.Spread = (MLRow.Estimate + MLRow.ScaleFactor) / (MLRow.Estimate + MLRow.ScaleFactor + MLRow.Offset + MLRow.Skewness)
+		Else
+			MLRow.Spread = 0
+		End If
 		Sum = MLRow.Counter * MLRow.Lower + (1 - MLRow.CeilingValue) * (1 - MLRow.Lower)
 		If (Sum > 0) Then
 			MLRow.MinEstimate = MLRow.Counter * MLRow.Lower / Sum
