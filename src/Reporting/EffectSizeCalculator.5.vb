@@ -60,9 +60,12 @@ Partial Module EffectSizeCalculator
         Else
             data.Variance = 1.0#
         End If
-        ' The four counts are summed here with no guard, so an all-zero table reaches this
-        ' division.
-        data.Spread = (data.Estimate + data.ScaleFactor) / (data.Estimate + data.ScaleFactor + data.Offset + data.Skewness)
+        ' The four counts are summed here, and an all-zero table leaves Spread at zero.
+        If data.Estimate + data.ScaleFactor + data.Offset + data.Skewness > 0.0# Then
+            data.Spread = (data.Estimate + data.ScaleFactor) / (data.Estimate + data.ScaleFactor + data.Offset + data.Skewness)
+        Else
+            data.Spread = 0.0#
+        End If
 
         ' Gives Counter*Lower / (Counter*Lower + (1-CeilingValue)*(1-Lower)). With Counter 0.8,
         ' CeilingValue 0.9 and Lower 0.1, this is 0.08 / (0.08 + 0.09), about 0.47.
