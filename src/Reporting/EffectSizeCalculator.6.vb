@@ -79,7 +79,7 @@ Namespace Reporting
                         Else
                             numPoints = .RowCount
                         End If
-                        If numPoints > 0 Then
+                        If .RowCount > 0 Then
                             groupIndex = groupIndex + 1
                             ' labels was filled in stat/cov order by the first pass. The label
                             ' here matches its group only while both passes keep that same
@@ -180,7 +180,7 @@ Namespace Reporting
                         Else
                             numPoints = .RowCount
                         End If
-                        If numPoints > 0 Then
+                        If .RowCount > 0 Then
                             groupIndex = groupIndex + 1
                             plot.Groups(groupIndex).Label = labels(groupIndex)
                             If options.Bins = 0 Then
