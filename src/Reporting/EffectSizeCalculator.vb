@@ -96,13 +96,13 @@ Partial Module EffectSizeCalculator
                         ' 6.283... is 2π and 12.566... is 4π. Unless both SDs are positive, no SE
                         ' is formed and the item gets the sentinel values below.
                         If .ResidualStatsValue.Sigma > 0.0# And .ResidualStatsValue.Quantile > 0.0# Then
-                            .ResidualStatsValue.Lower = expTerm * probRange / Math.Sqrt(6.28318530717958 * varRatio * .ResidualStatsValue.Sigma * .ResidualStatsValue.Sigma)
+                            .ResidualStatsValue.Lower = expTerm * probRange / Math.Sqrt(6.28318530717958 * varRatio * If(options.Bins = 1, .ResidualStatsValue.Sigma, .ResidualStatsValue.Quantile) ^ 2.0#)
                             .ResidualStatsValue.Upper = expTerm * (densLow - densHigh) / (12.56637061435916 * varRatio * .ResidualStatsValue.Quantile * .ResidualStatsValue.Sigma)
                             .ResidualStatsValue.Upper = .ResidualStatsValue.Upper - .ResidualStatsValue.Value7 * .ResidualStatsValue.Maximum * expTerm * probRange / (2.0# * .ResidualStatsValue.Quantile * .ResidualStatsValue.Sigma * Math.Sqrt(6.28318530717958) * varRatio ^ 1.5#)
-                            .ResidualStatsValue.Width = -.ResidualStatsValue.Value7 / (2.0# * .ResidualStatsValue.Sigma) * .ResidualStatsValue.Lower - .ResidualStatsValue.Maximum * .ResidualStatsValue.Maximum * .ResidualStatsValue.Upper
+                            .ResidualStatsValue.Width = -.ResidualStatsValue.Value7 / (2.0# * If(options.Bins = 1, .ResidualStatsValue.Sigma, .ResidualStatsValue.Quantile)) * .ResidualStatsValue.Lower - .ResidualStatsValue.Maximum * .ResidualStatsValue.Maximum * .ResidualStatsValue.Upper
                             ' SE as the square root of the weighted sum of the three variances,
                             ' each weight squared, with no cross terms.
-                            .ResidualStatsValue.Tail = Math.Sqrt(Math.Abs(.ResidualStatsValue.Lower * .ResidualStatsValue.Lower * varMean + .ResidualStatsValue.Upper * .ResidualStatsValue.Upper * varSd1 + .ResidualStatsValue.Width * .ResidualStatsValue.Width * varSd2))
+                            .ResidualStatsValue.Tail = Math.Sqrt(Math.Abs(.ResidualStatsValue.Lower * .ResidualStatsValue.Lower * varMean + .ResidualStatsValue.Upper * .ResidualStatsValue.Upper * If(options.Bins = 1, varSd1, varSd2) + .ResidualStatsValue.Width * .ResidualStatsValue.Width * If(options.Bins = 1, varSd2, varSd1)))
                         Else
                             .ResidualStatsValue.Tail = 0.0#
                         End If
@@ -257,20 +257,20 @@ Partial Module EffectSizeCalculator
                                 ' of the squared SDs, each zero for n ≤ 1.
                                 covMean = corr1 * sd1 * sd2 / count1 + corr2 * sd3 * sd4 / count2
                                 If count1 > 1.0# Then
-                                    covSd1 = 2.0# * corr1 * sd1 * sd1 * sd2 * sd2 / (count1 - 1.0#)
+                                    covSd1 = 2.0# * corr1 * corr1 * sd1 * sd1 * sd2 * sd2 / (count1 - 1.0#)
                                 Else
                                     covSd1 = 0.0#
                                 End If
                                 If count2 > 1.0# Then
-                                    covSd2 = 2.0# * corr2 * sd3 * sd3 * sd4 * sd4 / (count2 - 1.0#)
+                                    covSd2 = 2.0# * corr2 * corr2 * sd3 * sd3 * sd4 * sd4 / (count2 - 1.0#)
                                 Else
                                     covSd2 = 0.0#
                                 End If
                                 ' TestStatistic is the covariance of the two raw estimates, built
                                 ' from the same weights as Tail.
                                 .TestStatistic = summaries(study1).Groups(item1).ResidualStatsValue.Lower * summaries(study1).Groups(item2).ResidualStatsValue.Lower * covMean
-                                .TestStatistic = .TestStatistic + summaries(study1).Groups(item1).ResidualStatsValue.Upper * summaries(study1).Groups(item2).ResidualStatsValue.Upper * covSd1
-                                .TestStatistic = .TestStatistic + summaries(study1).Groups(item1).ResidualStatsValue.Width * summaries(study1).Groups(item2).ResidualStatsValue.Width * covSd2
+                                .TestStatistic = .TestStatistic + summaries(study1).Groups(item1).ResidualStatsValue.Upper * summaries(study1).Groups(item2).ResidualStatsValue.Upper * If(options.Bins = 1, covSd1, covSd2)
+                                .TestStatistic = .TestStatistic + summaries(study1).Groups(item1).ResidualStatsValue.Width * summaries(study1).Groups(item2).ResidualStatsValue.Width * If(options.Bins = 1, covSd2, covSd1)
                                 ' Here PValue holds the covariance on the log scale: TestStatistic
                                 ' times the product of both transform derivatives,
                                 ' 4b²/((b²−x1²)(b²−x2²)). It is zero when the denominator is not
