@@ -520,6 +520,7 @@ Module EquationParser
 					Loop
 				End If
 				tokenCount = tokenCount + 1
+				GrowTokenArrays(state, layout, tokenCount)
 				state.Headers(tokenCount) = token
 				If InStr(StringTable.ReadString(1420511), token) > 0 Then
 					state.Headers(tokenCount) = token & CStr(argTotal)
@@ -561,6 +562,7 @@ Module EquationParser
 				state.EndRow = state.EndRow + 1
 				position = position + 1
 				tokenCount = tokenCount + 1
+				GrowTokenArrays(state, layout, tokenCount)
 				state.Headers(tokenCount) = token
 				firstIndex = Int(SpecialFunctions.ParseDouble(firstDigits))
 				' A column number outside 1 to FirstRowIndex is reported through BuildCriteria. A
@@ -585,6 +587,7 @@ Module EquationParser
 				state.Ranges(state.EndRow).End = CInt(lastIndex)
 			ElseIf StringTable.ReadString(388185) = token Then
 				tokenCount = tokenCount + 1
+				GrowTokenArrays(state, layout, tokenCount)
 				' A token starting with 388185 always takes four characters.
 				state.Headers(tokenCount) = Mid(state.Suffix, position, 4)
 				position = position + 4
@@ -604,6 +607,7 @@ Module EquationParser
 				Loop
 				position = position + 1
 				tokenCount = tokenCount + 1
+				GrowTokenArrays(state, layout, tokenCount)
 				state.Headers(tokenCount) = token
 				' A token equal to PrinterName is replaced by -1.7E+308, the value rows past the
 				' data get in EvaluateExpression.
@@ -639,17 +643,7 @@ Module EquationParser
 				End If
 				position = position + 1
 				tokenCount = tokenCount + 1
-				' Only this branch grows the token arrays, by 500 slots at a time.
-				If tokenCount > layout.Left Then
-					layout.Left = layout.Left + 500
-					ReDim Preserve state.Items(layout.Left)
-					ReDim Preserve state.RowNames(layout.Left)
-					ReDim Preserve state.ColumnNames(layout.Left)
-					ReDim Preserve state.Headers(layout.Left)
-					ReDim Preserve state.Extras(layout.Left)
-					ReDim Preserve state.Positions(layout.Left)
-					ReDim Preserve state.Ranges(layout.Left)
-				End If
+				GrowTokenArrays(state, layout, tokenCount)
 				state.Headers(tokenCount) = token
 			Else
 				state.Prefix = FilterEvaluator.BuildCriteria(state.Suffix, token, state.Row, state.Positions)
@@ -674,6 +668,20 @@ Module EquationParser
 		For tokenCount = 1 To state.EndColumn
 			state.Tags(tokenCount) = state.ColumnNames(tokenCount)
 		Next
+	End Sub
+
+	' The token arrays grow by 500 slots at a time, in every branch that adds a token.
+	Private Sub GrowTokenArrays(ByRef state As AppEnums.ExportSettings, ByRef layout As AppEnums.ColumnLayout, tokenCount As Integer)
+		If tokenCount > layout.Left Then
+			layout.Left = layout.Left + 500
+			ReDim Preserve state.Items(layout.Left)
+			ReDim Preserve state.RowNames(layout.Left)
+			ReDim Preserve state.ColumnNames(layout.Left)
+			ReDim Preserve state.Headers(layout.Left)
+			ReDim Preserve state.Extras(layout.Left)
+			ReDim Preserve state.Positions(layout.Left)
+			ReDim Preserve state.Ranges(layout.Left)
+		End If
 	End Sub
 
 
@@ -724,7 +732,7 @@ Module EquationParser
 						Else
 							result = result & RewriteRange(pieces(pieceIndex))
 							If pieceIndex <> pieceCount Then
-								result = result & StringTable.ReadString(37224) & pieces(pieceIndex + 1)
+								result = result & StringTable.ReadString(37224)
 							End If
 						End If
 					Next
@@ -850,9 +858,9 @@ Module EquationParser
 					joiner = StringTable.ReadString(395416)
 					Exit For
 				Case StringTable.ReadString(534395)
-					' A 534395 or 293506 in one of the last two positions is not treated as an
-					' operator, and the scan moves on.
-					If pos + 1 < length Then
+					' A 534395 or 293506 in the last position is not treated as an operator, and
+					' the scan moves on.
+					If pos < length Then
 						nextCh = Mid(work, pos + 1, 1)
 						If nextCh = StringTable.ReadString(534392) Then
 							work = Replace(work, StringTable.ReadString(534392), "")
@@ -867,7 +875,7 @@ Module EquationParser
 						Exit For
 					End If
 				Case StringTable.ReadString(293506)
-					If pos + 1 < length Then
+					If pos < length Then
 						nextCh = Mid(work, pos + 1, 1)
 						If nextCh = StringTable.ReadString(534395) Then
 							work = Replace(work, StringTable.ReadString(534395), "")
@@ -992,7 +1000,7 @@ Module EquationParser
 					compareOp = StringTable.ReadString(244249)
 					Exit For
 				Case StringTable.ReadString(293506)
-					If pos + 1 < length Then
+					If pos < length Then
 						nextCh = Mid(condition, pos + 1, 1)
 						If nextCh = StringTable.ReadString(534395) Then
 							condition = Replace(condition, StringTable.ReadString(534395), "")
@@ -1007,7 +1015,8 @@ Module EquationParser
 			End Select
 		Next
 
-		' With no operator, both sides stay Nothing and the result is an empty string.
+		' With no operator, the condition is returned as given.
+		If compareOp = "" Then Return condition
 		leftSide = sides(1)
 		rightSide = sides(2)
 		For col = 1 To GlobalSettings.FirstRowIndex
