@@ -230,9 +230,9 @@ Partial Friend NotInheritable Class ErrorBarPlotBuilder
                 'Delete the redundant separator at the end.
                 TextStr = Trim(TextStr)
 
-                ' This assumes at least one term was appended. Each term ends with a separator, so
+                ' When at least one term was appended, each term ends with a separator, so
                 ' dropping the last character removes only the trailing one.
-                TextStr = Left(TextStr, TextStr.Length - 1)
+                If TextStr.Length > 0 Then TextStr = Left(TextStr, TextStr.Length - 1)
                 If .NumXVars = 1 Then
                     TextStr += If(AllZero, StringTable.ReadString(927847), "")
                 Else
