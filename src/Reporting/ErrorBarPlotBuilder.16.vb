@@ -46,7 +46,7 @@ Namespace Reporting
                             With _boxPlotInput.XYData(_boxPlotInput.SPL.NumRows)
                                 ' The group number runs on across sections. With 3 categories,
                                 ' section 1 category 2 becomes group 2 + 1*3 = 5.
-                                .Y = Sections2(m1).Var(j).Data(m2).S.Mean : .Group = m2 + m1 * Sections2(m1).Var(j).NumCats
+                                .Y = Sections2(m1).Var(j).Data(m2).S.Mean : .Group = m2 + m1 * _boxPlotInput.SPL.NumGrp1s
                                 .Grp1 = m2 : .Grp2 = m1 + 1
                                 .F = 1
                                 .ErrX.N = 0 : .ErrY.N = 0
