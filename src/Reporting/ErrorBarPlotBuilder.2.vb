@@ -45,9 +45,9 @@ Partial Friend NotInheritable Class ErrorBarPlotBuilder
                 ChartHelpers.PollForCancel()
                 StyleMapper.AppendLine(Panel.RichTextBox_Notes, StringTable.ReadString(570508) & System.Math.Abs(CurrentResidual))
             End If
-            ' Rows whose end value is the -1.7E+308 missing marker add nothing to the error
-            ' totals.
-            If Not (ResultA.EndValue = -1.7E+308) Then
+            ' Rows whose end value or residual is the -1.7E+308 missing marker add nothing to
+            ' the error totals.
+            If Not (ResultA.EndValue = -1.7E+308) AndAlso Not (ResultA.Curve.Residual = -1.7E+308) Then
                 Options.SumAbsResid = Options.SumAbsResid + System.Math.Abs(ResultA.Curve.Residual)
                 ' Percent error is taken against the observed value when its size exceeds
                 ' ChartScale, else against the prediction, else the raw residual is added. For
