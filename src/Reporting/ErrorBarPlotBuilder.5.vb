@@ -55,7 +55,13 @@ Partial Friend NotInheritable Class ErrorBarPlotBuilder
             SpanValue = ModelBackup.DFe
             If SpanValue > 0 Then MinValue = DistributionFunctions.FQuantile(1 - ModelBackup.AlphaTests, ThirdFactorB, SpanValue)
         End If
-        If ModelBackup.FFProb <= Options.AlphaTests Then _significanceMark = StringTable.ReadString(202321) Else _significanceMark = StringTable.ReadString(202328)
+        If ModelBackup.FFProb = -1.7E+308 Then
+            _significanceMark = ""
+        ElseIf ModelBackup.FFProb <= Options.AlphaTests Then
+            _significanceMark = StringTable.ReadString(202321)
+        Else
+            _significanceMark = StringTable.ReadString(202328)
+        End If
         Select Case _analysisCode
             ' Code 428 writes no model row.
             Case 428
