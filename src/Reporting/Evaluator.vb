@@ -1170,7 +1170,7 @@ Finish:
             If tailRequest.Stiffness > target Then
                 anchorValue = logOdds
             Else
-                anchorValue = upperApprox
+                anchorValue = lowerApprox
             End If
 
         Else
