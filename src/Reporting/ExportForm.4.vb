@@ -116,6 +116,11 @@ Partial Friend NotInheritable Class ExportForm
           End If
         End If
       Next varIndex
+      If toWorksheets And RowCount > 16384 Then
+        MsgBox(StringTable.ReadString(387491))
+        HasFailed = True
+        Exit Sub
+      End If
       If toWorksheets Then
         ' One part per 255 columns, rounded up: 300 columns give 2 parts, 255 give 1.
         WeightValue = CInt(Math.Ceiling((_variableCount + SecondaryCount) / 255))
