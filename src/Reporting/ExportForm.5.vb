@@ -234,7 +234,7 @@ Partial Class ExportForm
                     If TempVar.DataType = Values.DataKind.Secondary Then
                         StatTransferNative.ST_SetVarDouble(Env, 4, 0)
                     Else
-                        StatTransferNative.SetVariableFromString(Env, 10, "")
+                        StatTransferNative.SetVariableFromString(Env, 4, "")
                         StatTransferNative.ST_SetVarMissing(Env, 4)
                     End If
 
