@@ -93,6 +93,11 @@ Partial Friend NotInheritable Class ExportForm
          ' Priority at least 34.
          If .Priority < maxLength + 4 Then .Priority = maxLength + 4
 
+         .Slot = .Revision * .Priority +
+                 (.Group + 4) * .Category
+
+         .Channel = .Revision * .Priority
+
          Dim trimmedName As String
          trimmedName = Trim$(outputPath)
          Dim extension As String
