@@ -125,7 +125,7 @@ Partial Friend NotInheritable Class FactorAnalysis
 		Printer.UnderlineHeaders = -1
 		Printer.MatFormat = 1
 		Printer.NumRows = ComponentCount
-		Printer.NumColumns = NumericCount
+		Printer.NumColumns = ComponentCount
 		Printer.MaxRows = GlobalSettings.CurrentSheetFormat.MaxRowCount
 		Printer.BoldRowLabels = -1
 		Printer.MaxColumns = 5
