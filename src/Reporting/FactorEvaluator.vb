@@ -78,7 +78,11 @@ Module FactorEvaluator
                             BuildFactorText = formattedValue
                         End If
                     Else
-                        BuildFactorText = formattedValue & StringTable.ReadString(50523) & multiValueStart
+                        If multiValueStart > "" Then
+                            BuildFactorText = formattedValue & StringTable.ReadString(50523) & multiValueStart
+                        Else
+                            BuildFactorText = formattedValue
+                        End If
                     End If
             End Select
 
