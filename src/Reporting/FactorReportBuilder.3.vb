@@ -131,13 +131,12 @@ Namespace Reporting
                                 _rowValues(5) = ListSamples.FormatNumberValue(.Restraints(1).Value, _analysis.Header)
 
                                 _rowValues(1) = StringTable.ReadString(181901)
-                            Else
+                            End If
 
                                 ' The label is passed with 0, and every numeric column is passed
                                 ' with _analysis.Rows.
                                 AutoReportModule.WriteFormattedValues(_rowValues(1), 0, _rowValues(2), _analysis.Rows, _rowValues(3), _analysis.Rows, _rowValues(4), _analysis.Rows, _rowValues(5), _analysis.Rows, _rowValues(6), _analysis.Rows, _rowValues(7), _analysis.Rows, _rowValues(8), _analysis.Rows, _rowValues(9), _analysis.Rows, _rowValues(10), _analysis.Rows, _rowValues(11), _analysis.Rows, _rowValues(12), _analysis.Rows, _writerState, "", 0)
 
-                            End If
                         End If
                     End With
 
