@@ -107,9 +107,9 @@ Namespace Reporting
                         If Not (.Phase = -1.7E+308) And .Bias > 0 Then
 
                             .Frequency = Sqrt(.Bias)
-                            ' With one valid group Area is 0, so no p-value is set, but limits
-                            ' still are.
-                            If .Frequency > 0 And .Area > 0 Then
+                            ' The z statistic needs no degrees of freedom, so one valid group
+                            ' still gets a p-value and limits.
+                            If .Frequency > 0 Then
                                 .Clearance = .Phase / .Frequency
                                 .Margin = 2.0# * DistributionFunctions.NormalCdf(-Abs(.Clearance))
                             End If
