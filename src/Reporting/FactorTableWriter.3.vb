@@ -78,7 +78,7 @@ Partial Friend NotInheritable Class FactorTableWriter
 							settings.Retries += 1
 						End If
 					Case 1 'add the correction to empty cells only
-						settings.Iterations = 0
+						rows(stratum).Iterations = 0
 						rows(stratum).Order = 0
 						settings.Retries += 1
 					Case 2 'add the correction as described in Snedecor & Cochran
@@ -488,8 +488,9 @@ Partial Friend NotInheritable Class FactorTableWriter
 
 						Case 2 ' Robinn's mantel-Haenszel method
 							' With fewer than two cases, n - 1 in the variance would be zero or
-							' negative, so the table is left unusable.
-							If _sampleCount < 2 Then
+							' negative, so the table is left unusable. An excluded table is also
+							' left unusable.
+							If rows(stratum).Order <> 0 Or _sampleCount < 2 Then
 								usable = 0
 								variance = -1.7E+308
 							Else
@@ -691,13 +692,13 @@ Partial Friend NotInheritable Class FactorTableWriter
 							End Select
 						Else
 
-							'log OR
-							estimates(rowCount) = CType(rows(stratum).Constraints(measure).Clone, EstimateTypes.ConLimType)
+							'log OR, kept in slot 0, which is not passed to the pool
+							estimates(0) = CType(rows(stratum).Constraints(measure).Clone, EstimateTypes.ConLimType)
 
-							cells(measure, rowCount) = rows(stratum).SectionList(measure)
-							cells(measure, rowCount).Iterations = rows(stratum).Iterations
-							cells(measure, rowCount).Order = rows(stratum).Order
-							cells(measure, rowCount).Shrinkage = -1.7E+308
+							cells(measure, 0) = rows(stratum).SectionList(measure)
+							cells(measure, 0).Iterations = rows(stratum).Iterations
+							cells(measure, 0).Order = rows(stratum).Order
+							cells(measure, 0).Shrinkage = -1.7E+308
 						End If
 					End If
 				Next
@@ -784,7 +785,7 @@ Partial Friend NotInheritable Class FactorTableWriter
 				Case 1
 					estimates(stratum) = CType(rows(stratum).Constraints(measure).Clone, EstimateTypes.ConLimType)
 					cells(measure, stratum) = rows(stratum).SectionList(measure)
-					cells(measure, rowCount).Iterations = rows(stratum).Iterations
+					cells(measure, stratum).Iterations = rows(stratum).Iterations
 					With cells(measure, stratum)
 						.Shrinkage = rows(stratum).Constraints(measure).SE
 						If .Shrinkage > 0 Then
@@ -796,7 +797,7 @@ Partial Friend NotInheritable Class FactorTableWriter
 				Case 2
 					estimates(stratum) = CType(rows(stratum).Constraints(measure).Clone, EstimateTypes.ConLimType)
 					cells(measure, stratum) = rows(stratum).SectionList(measure)
-					cells(measure, rowCount).Iterations = rows(stratum).Iterations
+					cells(measure, stratum).Iterations = rows(stratum).Iterations
 					With cells(measure, stratum)
 						.Shrinkage = rows(stratum).Constraints(measure).SE
 						If .Shrinkage > 0 Then
@@ -808,7 +809,7 @@ Partial Friend NotInheritable Class FactorTableWriter
 				Case 3
 					estimates(stratum) = CType(rows(stratum).Restraints(measure).Clone, EstimateTypes.ConLimType)
 					cells(measure, stratum) = rows(stratum).SectionList(measure)
-					cells(measure, rowCount).Iterations = rows(stratum).Iterations
+					cells(measure, stratum).Iterations = rows(stratum).Iterations
 					With cells(measure, stratum)
 						.Shrinkage = rows(stratum).Restraints(measure).SE
 						If .Shrinkage > 0 Then
