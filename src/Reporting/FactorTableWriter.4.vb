@@ -205,7 +205,7 @@ Namespace Reporting
             ReDim data.Elements(0).Profile(data.Elements(0).Spacing)
             For item = 1 To data.Elements(0).Spacing
                 data.Elements(0).Profile(item) = -1.7E+308
-                If data.Elements(0).Samples(item) > 0 Then
+                If data.Elements(0).Samples(item) > 0 And data.Elements(0).Spectrum(item) <> -1.7E+308 Then
                     data.Elements(0).Resistance = data.Elements(0).Resistance + data.Elements(0).Samples(item)
                     data.Elements(0).Reactance = data.Elements(0).Reactance + data.Elements(0).Samples(item) * data.Elements(0).Samples(item)
                     ' This uses the Phase already stored in element 0, so the weighted mean must
