@@ -136,7 +136,8 @@ Partial Friend NotInheritable Class FactorTableWriter
                     Case 2
 
                         ' Shrinkage is kept even for excluded studies. Those studies leave
-                        ' weights, ratios and logRatios at the 0 that ReDim gave them.
+                        ' weights at the 0 that ReDim gave them and get the marker in ratios and
+                        ' logRatios.
                         shrinkageValues(cellIndex) = .Shrinkage
 
                         If .Order = 0 Then
@@ -175,6 +176,9 @@ Partial Friend NotInheritable Class FactorTableWriter
                             Else
                                 varianceTerms(cellIndex) = -1.7E+308
                             End If
+                        Else
+                            ratios(cellIndex) = -1.7E+308
+                            logRatios(cellIndex) = -1.7E+308
                         End If
 
                     ' This method pools a difference, which may be zero or negative. The tests
@@ -246,6 +250,8 @@ Partial Friend NotInheritable Class FactorTableWriter
                         summary.Upper = summary.Value + criticalValue * summary.SE
                     Else
                         summary.Value = -1.7E+308
+                        summary.Lower = -1.7E+308
+                        summary.Upper = -1.7E+308
                     End If
                 Else
                     summary.Value = -1.7E+308
@@ -528,7 +534,7 @@ Partial Friend NotInheritable Class FactorTableWriter
                                 weights(cellIndex) = cellVariances(cellIndex)
 
                                 expected = .Radius * (.Flange + .FlangeWidth) / .Eccentricity
-                                If expected > 0 Then
+                                If expected > 0 And cellVariances(cellIndex) > 0 Then
                                     logOddsRatio = (.Flange - expected) / cellVariances(cellIndex)
                                     logOddsRatios(cellIndex) = logOddsRatio
 
