@@ -172,7 +172,7 @@ Namespace Reporting
                 rateRatioText = ""
                 rateDifference = -1.7E+308
                 rateDifferenceText = ""
-                If total1 >= 0 Then
+                If total1 > 0 Then
                     rate1 = events1 / total1
                     rateText1 = ListSamples.FormatNumberValue(rate1, _options.Header)
                     ' Odds are taken only for a rate in [0, 1), because a rate of 1 would divide
@@ -181,7 +181,7 @@ Namespace Reporting
                         odds1 = rate1 / (1 - rate1)
                     End If
                 End If
-                If total2 >= 0 Then
+                If total2 > 0 Then
                     rate2 = events2 / total2
                     rateText2 = ListSamples.FormatNumberValue(rate2, _options.Header)
                     If rate2 < 1 And rate2 >= 0 Then
