@@ -554,7 +554,7 @@ Module FactorVariableBuilder
                 ProcDataHelpers.ResetVariable(factorList(breakParms.NumBreakVars))
                 factorList(breakParms.NumBreakVars).VarName = ProcDataHelpers.FormatValueLabel(breakParms.VariableNames, 0.0, 0, factorList(breakParms.NumBreakVars).Var.VarNo)
                 factorList(breakParms.NumBreakVars).VarLabel = ProcDataHelpers.GetLabelText(factorList(breakParms.NumBreakVars).Var.VarNo)
-                factorList(breakParms.NumBreakVars).VarNameLabel = ProcDataHelpers.FormatValueLabel(GlobalSettings.PrimaryFontInfo, 0.0, 0, factorList(breakParms.NumBreakVars).Var.VarNo)
+                factorList(breakParms.NumBreakVars).VarNameLabel = ProcDataHelpers.GetVarDisplayName(factorList(breakParms.NumBreakVars), GlobalSettings.PrimaryFontInfo, 0)
             End If
         Next breakIndex
     End Sub
