@@ -74,7 +74,7 @@ Partial Friend NotInheritable Class FactorialAnalyzer
 
 		Quartile3 = 0.0#
 		If ColumnWidth > 0 Then
-			For CharIndex2 = 1 To LevelColumnCount
+			For CharIndex2 = 1 To ColumnWidth
 				Quartile3 = Quartile3 + SampleCount / 4.0# * SourceValues(RowIndexes(CharIndex2)) * SourceValues(RowIndexes(CharIndex2))
 			Next
 		End If
