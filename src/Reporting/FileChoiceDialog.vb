@@ -14,7 +14,7 @@ Partial Class FileChoiceDialog
         REPLACE_NO = ListSamples.Quote(FileInfo.Name(6), False)
 
         QuestionLabel.Text = Replace(QuestionLabel.Text, FILENAME_REPLACEMENT_STRING, REPLACE_YES)
-        FirstChoiceLabel.Text = Replace(FirstChoiceLabel.Text, FILENAME_REPLACEMENT_STRING, REPLACE_NO)
+        FirstChoiceLabel.Text = Replace(FirstChoiceLabel.Text, FILENAME_REPLACEMENT_STRING, REPLACE_YES)
         SecondChoiceLabel.Text = Replace(SecondChoiceLabel.Text, FILENAME_REPLACEMENT_STRING, REPLACE_NO)
 
         AlwaysCheckBox.Text = Replace(AlwaysCheckBox.Text, FILENAME_REPLACEMENT_STRING, REPLACE_NO)
