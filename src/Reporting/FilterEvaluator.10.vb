@@ -58,7 +58,7 @@ Partial Module FilterEvaluator
                         Dim result As DialogResult = MessageBox.Show("The Filter design was NOT saved, because another user" & vbLf & "already has " & ListSamples.Quote(.FileName, False) & " open." & vbLf & "Only one user can open a data file for saving.", "File Locked", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End If
                 Catch ex As Exception
-                    Dim result As DialogResult = MessageBox.Show("The Filter design was NOT saved, because another user" & vbLf & "already has " & ListSamples.Quote(.FileName, False), "File Locked", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Dim result As DialogResult = MessageBox.Show("The Filter design was NOT saved, and the file may be incomplete." & vbLf & "File: " & ListSamples.Quote(.FileName, False) & vbLf & ex.Message, "File Save Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 			End If
 
