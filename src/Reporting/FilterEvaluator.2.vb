@@ -48,10 +48,11 @@ Namespace Reporting
 							' advances it again.
 							pos = pos + 1
 							ch = Mid(equation, pos, 1)
+							digits = ""
 							Do While InStr(StringTable.ReadString(1065361), ch) > 0
 								digits = digits + ch
-								ch = Mid(equation, pos, 1)
 								pos = pos + 1
+								ch = Mid(equation, pos, 1)
 								If pos > length Then Exit Do
 							Loop
 							parts(partCount) = parts(partCount) + GlobalSettings.ColumnNames(CInt(digits))
@@ -429,7 +430,7 @@ Namespace Reporting
 						End If
 						' A name that ends at the last character gets the default boundary
 						' character instead of being read past the end.
-						If position + Len(oldName) < Len(workFormula) Then
+						If position + Len(oldName) <= Len(workFormula) Then
 							nextChar = Mid(workFormula, position + Len(oldName), 1)
 							offset = 0
 							Do While nextChar = StringTable.ReadString(50523)
