@@ -22,7 +22,7 @@ Partial Module FilterEvaluator
         Dim Count As Integer = 0
         For I As Integer = 1 To NumExpressions
             If Expression(I) <> "" Then
-                FilterString2 = NormalizeBrackets(FilterString2)
+                FilterString2 = NormalizeBrackets(Expression(I))
                 FilterString2 = ReplaceKeywords(FilterString2)
                 FilterString2 = Replace(FilterString2, StringTable.ReadString(261249), StringTable.ReadString(37525))
                 FilterString2 = Replace(FilterString2, StringTable.ReadString(388016), StringTable.ReadString(37224))
@@ -220,6 +220,7 @@ Partial Module FilterEvaluator
                             Else
                                 InQuotes = True
                                 Occurance = 1
+                                HadText = False
                             End If
                             Temp = Temp + StringTable.ReadString(388185)
                             EndOccur = False
