@@ -140,6 +140,9 @@ Namespace Reporting
                         ' show the filter marks while rows are hidden.
                         ApplyColumnRenderers()
                         RefreshRowVisibility(True, 1, 1)
+                        If UpdateOnly Then
+                            AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.ResumeLayout()
+                        End If
                     Else
                         If Not UpdateOnly Then
                             ResetRowsAppearance()
