@@ -179,6 +179,7 @@ ReportErrors:
 					End If
 					' An earlier condition on the same variable that already failed keeps its red
 					' mark; coloring is skipped so this condition's result does not clear it.
+					skipColoring = False
 					For prevIdx = 1 To condIdx - 1
 						If varNumbers(condIdx) = varNumbers(prevIdx) Then
 							If ._groupByDefinition.Filter.Conditions(prevIdx).HasError Then
