@@ -220,7 +220,7 @@ Namespace Reporting
                         End If
                     Next ST
                     If SBad = 0 Then
-                        If Abs(Den) > 0 Then
+                        If Abs(SDen) > 0 Then
                             ScaleVal = SNum / SDen
                             ' Percent is on a 0–100 scale; Percent = 50 gives a normal quantile of
                             ' 0, so EDval is the back-transformed Ratio alone.
