@@ -24,8 +24,8 @@ Partial Friend NotInheritable Class FitReport
 			Case 0
 				
 			Case 1 'power series models
-				D.FPT.InnLimit = 8
-				D.FPT.InnNumerLimit = 8
+				D.FPT.InnLimit = 16
+				D.FPT.InnNumerLimit = 16
 				ReDim D.FPT.Add(D.FPT.InnLimit)
 				ReDim D.FPT.Inn(D.FPT.InnLimit)
 				ReDim D.FPT.Mult(D.FPT.InnLimit)
