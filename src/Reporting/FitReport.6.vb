@@ -39,7 +39,7 @@ Partial Friend NotInheritable Class FitReport
                 ' Terms up to InnNumerLimit join the outer expression, and later ones join the
                 ' inner one.
                 If i <= fit.FPT.InnNumerLimit Then
-                    If fit.FPT.Beta(NumPeri) < 0.0# Then
+                    If fit.FPT.Beta(NumPeri) >= 0.0# Then
                         ' Dbl = 2 prints coefficients in single precision, which gives fewer
                         ' digits.
                         If fit.Dbl = 2 Then
@@ -55,7 +55,7 @@ Partial Friend NotInheritable Class FitReport
                         End If
                     End If
                 Else
-                    If fit.FPT.Beta(NumPeri) < 0.0# Then
+                    If fit.FPT.Beta(NumPeri) >= 0.0# Then
                         If fit.Dbl = 2 Then
                             InnerTempStr = InnerTempStr & " + " & Trim$(CStr(System.Math.Abs(CSng(fit.FPT.Beta(NumPeri))))) & StringTable.ReadString(954578) & FuncStr
                         Else
@@ -72,7 +72,7 @@ Partial Friend NotInheritable Class FitReport
             End If
         Next
         ' The outer expression is wrapped only when inner terms exist.
-        If InnerTempStr <> "" Then CoefStr = "(" & CoefStr & "*[" & InnerTempStr & ")"
+        If InnerTempStr <> "" Then CoefStr = "(" & CoefStr & "*[" & InnerTempStr & "])"
         '  label full model
         fit.Mdl = "(" & CoefStr & ")"
         ListSamples.RemoveAllOccurrences(fit.Mdl, "PMdl")
