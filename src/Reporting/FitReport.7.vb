@@ -102,6 +102,8 @@ NextNLINControl:
                             ' this point StdErr holds this row's derivatives.
                             If (fit.ResidTran(fit.Row) <> -1.7E+308 And savedResidTran <> -1.7E+308) Then
                                 fit.StdErr(parmNo) = (savedResidTran - fit.ResidVal) / delta
+                            Else
+                                fit.StdErr(parmNo) = 0
                             End If
                             fit.FPT.Beta(parmNo) = savedBeta
                         End If
@@ -282,7 +284,7 @@ NextNLINControl:
 
                                 ' The step factor becomes the smallest limit over all parameters,
                                 ' so no free parameter passes its bound.
-                                If alphc2 >= stepLimit Then alphc2 = stepLimit
+                                If fit.T0(parmNo) <> 0 AndAlso alphc2 >= stepLimit Then alphc2 = stepLimit
                             Next
                             If alphc2 < fit.StepSize Then
                                 If (fit.ShowIters = 1) Then
