@@ -139,8 +139,8 @@ BYE:
         XPRow = 0
         For I = 1 To Fit.FPT.NumObs
 
-            If (Not Fit.XRaw(I) = -1.7E+308) AndAlso _
-                (Not Fit.ResidRaw(I) = -1.7E+308) Then
+            If (Not Fit.XTran(I) = -1.7E+308) AndAlso _
+                (Not Fit.ResidTran(I) = -1.7E+308) Then
 
                 XPRow = XPRow + 1
                 With XP(XPRow)
@@ -378,10 +378,9 @@ BYE:
         ' If the fitted value cannot be back-transformed, ResidRaw stays missing and PredVal gets
         ' the missing marker.
         If (YHat = -1.7E+308) Then GoTo 3335
-        Fit.ResidRaw(Fit.Row) = YHat
-        YHat = FitRoutines.BackTransformY(Fit.FPT.YTransNo, Fit.YTran(Fit.Row))
-        If YHat <> -1.7E+308 Then
-            Fit.ResidRaw(Fit.Row) = Fit.ResidRaw(Fit.Row) - YHat
+        Fit.ResidRaw(Fit.Row) = FitRoutines.BackTransformY(Fit.FPT.YTransNo, Fit.YTran(Fit.Row))
+        If Fit.ResidRaw(Fit.Row) <> -1.7E+308 Then
+            Fit.ResidRaw(Fit.Row) = YHat - Fit.ResidRaw(Fit.Row)
         Else
             Fit.ResidRaw(Fit.Row) = -1.7E+308
         End If
