@@ -69,7 +69,9 @@ Namespace Reporting
             _rowValues(3) = ListSamples.FormatNumberValue(NProb, d.FmtPr)
 
             ' The fit is judged non-normal at the 5% level.
-            If ((NProb) < 0.05) Then
+            If (NProb = -1.7E+308) Then
+                _rowValues(4) = ""
+            ElseIf ((NProb) < 0.05) Then
                 _rowValues(4) = StringTable.ReadString(202321)
             Else
                 _rowValues(4) = StringTable.ReadString(202328)
