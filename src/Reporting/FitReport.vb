@@ -399,13 +399,13 @@ L3:
   End Sub
 
   ''' <summary>
-  ''' Any error is reported on rawFit, not on tranFit.
+  ''' Any error is reported on tranFit, not on rawFit.
   ''' </summary>
   Private Sub ValidateFitPair(ByRef rawFit As RegressionModule.CFitType, ByRef tranFit As RegressionModule.CFitType)
     Dim errorCode As Integer
     PrepareFitData(rawFit, tranFit, errorCode)
     If errorCode > 0 Then
-      rawFit.FormError = _names(errorCode)
+      tranFit.FormError = _names(errorCode)
       Exit Sub
     End If
   End Sub
