@@ -251,7 +251,7 @@ Partial Friend NotInheritable Class FitReportWriter2
 
       If cx <> 0 Then Exit Sub
 
-      If Abs(About) > 0.0 Then
+      If Abs(cAbout) > 0.0 Then
          SY = SinnerPA / cAbout
          ' Pcen is a percentage. For example, 95 becomes 0.95, whose standard normal quantile is
          ' about 1.645.
