@@ -82,7 +82,7 @@ Partial Friend NotInheritable Class FitReportWriter2
 
         Dim L1, M1 As String
         L1 = ListSamples.FormatNumberValue(AR2, A.FmtR2)
-        M1 = ListSamples.FormatNumberValue(BR2, A.FmtR2)
+        M1 = ListSamples.FormatNumberValue(BR2, B.FmtR2)
         AutoReportModule.AppendValues(StringTable.ReadString(1107532),
               0, L1, 0, M1, 0, _hypothesisType, "", 0)
 
