@@ -57,8 +57,8 @@ Namespace Reporting
                     '================================ Custom Functional Form ========================
                 Case 1
                     '================================ Standard Linear (61) ==========================
-                    d.FPT.InnLimit = 8                                               'Set array size
-                    d.FPT.InnNumerLimit = 8
+                    d.FPT.InnLimit = 16                                              'Set array size
+                    d.FPT.InnNumerLimit = 16
                     ' Slots run from 0 to InnLimit. The counter is incremented before each store,
                     ' so slot 0 stays unused and checked terms fill slots 1 onward in the order
                     ' tested.
