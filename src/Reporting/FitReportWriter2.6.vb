@@ -60,7 +60,7 @@ Partial Friend NotInheritable Class FitReportWriter2
 				End If
 			End If
 		Next I
-		If SimLab <> "g0(x) = " Then ScaleOut = "(" & ScaleOut & " - (" & SimLab & ")"
+		If SimLab <> "g0(x) = " Then ScaleOut = "(" & ScaleOut & ") - (" & SimLab & ")"
 		FitType.Mdl = "(" & ScaleOut & ")"
 		ListSamples.RemoveAllOccurrences(FitType.Mdl, ", ")
 		ScaleOut = ""
