@@ -92,9 +92,8 @@ Partial Friend NotInheritable Class FitReportWriter2
                         ComputeRowResidual(myFit)
                         ' StdErr serves here as scratch for one row of derivatives. (r0 - r1) / h
                         ' is minus the forward-difference slope of the residual. A row where
-                        ' either residual is the missing value -1.7E+308 leaves StdErr(j)
-                        ' unchanged.
-                        If myFit.ResidTran(myFit.Row) <> -1.7E+308 And ResidTranSave <> -1.7E+308 Then myFit.StdErr(j) = (ResidTranSave - myFit.ResidVal) / BetaStep
+                        ' either residual is the missing value -1.7E+308 sets StdErr(j) to 0.
+                        If myFit.ResidTran(myFit.Row) <> -1.7E+308 And ResidTranSave <> -1.7E+308 Then myFit.StdErr(j) = (ResidTranSave - myFit.ResidVal) / BetaStep Else myFit.StdErr(j) = 0
                         myFit.FPT.Beta(j) = BetaSave
                     End If
                 Next j
@@ -199,6 +198,7 @@ Partial Friend NotInheritable Class FitReportWriter2
                         myFit.StepSize = 1
                         UpperStep = myFit.StepSize
                         For j = 1 To myFit.FPT.NumParms
+                            z = myFit.StepSize
                             If myFit.T0(j) < 0 Then
                                 ' z is the fraction of the step that reaches the lower bound,
                                 ' |bound - FBeta| / |T0|. It is computed through logs so a huge
@@ -284,9 +284,11 @@ Partial Friend NotInheritable Class FitReportWriter2
                             Return
                         End If
                         ' This check comes after Beta is set to the trial point but before its sum
-                        ' of squares is computed, so on this Return Beta holds an unevaluated
-                        ' step.
+                        ' of squares is computed, so on this Return Beta is reset to FBeta.
                         If myFit.Iteration > myFit.MaxIters Then
+                            For i = 1 To myFit.FPT.NumParms
+                                myFit.FPT.Beta(i) = myFit.FBeta(i)
+                            Next i
                             myFit.Iteration = myFit.Iteration - 1
                             If myFit.ShowIters = 1 Then
                                 AddIterationLine(myFit)
