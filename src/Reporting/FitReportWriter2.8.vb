@@ -346,9 +346,9 @@ Partial Friend NotInheritable Class FitReportWriter2
             Fit.ResidRaw(Fit.Row) = -1.7E+308
             If YHatTrans <> -1.7E+308 Then
                 Fit.ResidRaw(Fit.Row) = YHatTrans
-                YHatTrans = FitRoutines.BackTransformY(Fit.FPT.YTransNo, Fit.YTran(Fit.Row))
-                If YHatTrans <> -1.7E+308 Then
-                    Fit.ResidRaw(Fit.Row) = Fit.ResidRaw(Fit.Row) - YHatTrans
+                Dim YObsRaw As Double = FitRoutines.BackTransformY(Fit.FPT.YTransNo, Fit.YTran(Fit.Row))
+                If YObsRaw <> -1.7E+308 Then
+                    Fit.ResidRaw(Fit.Row) = Fit.ResidRaw(Fit.Row) - YObsRaw
                 Else
                     Fit.ResidRaw(Fit.Row) = -1.7E+308
                 End If
