@@ -53,7 +53,9 @@ Partial Friend NotInheritable Class FitReportWriter2
         _rowCells(2) = ListSamples.FormatNumberValue(statistic, fit.FmtTS)
         _rowCells(3) = ListSamples.FormatNumberValue(probability, fit.FmtPr)
 
-        If probability < 0.05 Then
+        If probability = -1.7E+308 Then
+            _rowCells(4) = ""
+        ElseIf probability < 0.05 Then
             _rowCells(4) = StringTable.ReadString(202321)
         Else
             _rowCells(4) = StringTable.ReadString(202328)
