@@ -424,10 +424,10 @@ ShowMsg:
 		' from MMTR.
 		Dim ErrNum As Integer
 
-		' A non-zero ErrNum indexes _cellTexts, and the message is stored on ND, not on MMTR.
+		' A non-zero ErrNum indexes _cellTexts, and the message is stored on MMTR, not on ND.
 		CopyFitData(ND, MMTR, ErrNum)
 		If ErrNum > 0 Then
-			ND.FormError = _cellTexts(ErrNum)
+			MMTR.FormError = _cellTexts(ErrNum)
 			Exit Sub
 		End If
 	End Sub
