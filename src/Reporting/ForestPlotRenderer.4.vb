@@ -199,7 +199,7 @@ Namespace Reporting
                                 TitleW = .TitleWidth
                                 SymG.Radius = .SymRadius
                                 SymG.PcntSize = 100
-                                SymG.BorderWidth = 0
+                                If Lgnd.GLabSymDisplayType <> ZENDEZO.Enums._GLabSymDisplayType.AsARectangle Then SymG.BorderWidth = 0
                                 Select Case Lgnd.GLabSymDisplayType
                                     Case ZENDEZO.Enums._GLabSymDisplayType.AsARectangle
                                         If Lgnd.GLabUseActualSymSize = 1 Then
