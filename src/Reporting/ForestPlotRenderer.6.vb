@@ -32,7 +32,7 @@ Namespace Reporting
 			' Grp follows the sort order in IY, so Grp(i) is the group of the i-th sorted point
 			' and lines up with IY(i) in ComputeGroupSummaries.
 			For i = 1 To PD.PlotData.PointCount
-				Grp(i) = PA(IY(i)).Group
+				Grp(i) = PA(S(IY(i))).Group
 			Next i
 
 			' Load the static plot data
