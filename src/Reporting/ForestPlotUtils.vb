@@ -288,7 +288,7 @@ Module ForestPlotUtils
             End If
 
 
-            If rows(rowIndex).Loads.CentroidZ > 0 Then
+            If rows(rowIndex).Loads.ColumnTotal1 > 0 Then
                 rows(rowIndex).Loads.Proportion2 = rows(rowIndex).Loads.ColumnTotal1 / rows(rowIndex).Loads.Camber
             Else
                 rows(rowIndex).Loads.Proportion2 = 0
