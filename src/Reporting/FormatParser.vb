@@ -69,7 +69,7 @@ Module FormatParser
         Dim XL_Graphics As System.Drawing.Graphics = Nothing
         Dim X_Str As String
         Dim SingleHeight As Integer
-        Dim El_Label As Windows.Forms.Label
+        Dim El_Label As Windows.Forms.Label = Nothing
         Dim Ex_Err As Exception
         ' The row header has to fit the row count as text. For example, 1000 rows are measured as
         ' "1000".
@@ -84,7 +84,8 @@ Module FormatParser
             ' FontSizeAdjust.
             SingleHeight = ImageFactory.FontSizeAdjust(25 + (7 * Len(X_Str)))
         End Try
-        XL_Graphics.Dispose()
+        If XL_Graphics IsNot Nothing Then XL_Graphics.Dispose()
+        If El_Label IsNot Nothing Then El_Label.Dispose()
         Return SingleHeight
     End Function
 
@@ -115,6 +116,9 @@ Module FormatParser
         ' A column of -1 means whole rows, and a row of -1 means whole columns. Columns are fixed
         ' first, so a whole-sheet selection (both -1) ends up starting at 0,0 and covering the
         ' full sheet.
+        If rng Is Nothing Then
+            rng = New FarPoint.Win.Spread.Model.CellRange(sh.ActiveRowIndex, sh.ActiveColumnIndex, 1, 1)
+        End If
         If rng.Column = -1 Then
             If ExtendedOnly = True Then
                 ' ExtendedOnly limits the size to the non-empty count instead of the full sheet.
@@ -129,9 +133,6 @@ Module FormatParser
             Else
                 rng = New FarPoint.Win.Spread.Model.CellRange(0, rng.Column, sh.RowCount, rng.ColumnCount)
             End If
-        End If
-        If rng Is Nothing Then
-            rng = New FarPoint.Win.Spread.Model.CellRange(sh.ActiveRowIndex, sh.ActiveColumnIndex, 1, 1)
         End If
     End Sub
 
@@ -676,6 +677,8 @@ Module FormatParser
                     val = Right(val, val.Length - 1)
                     If Left(val, 1) = GlobalSettings.PrinterPort Then
                         val = "-" & Right(val, val.Length - 1)
+                    Else
+                        val = "-" & val
                     End If
 
                 End If
