@@ -156,7 +156,7 @@ Namespace Reporting
                     End With
                 Next
             End If
-            Return False
+            Return True
         End Function
 
         Private Sub Execute()
