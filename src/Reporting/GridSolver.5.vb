@@ -15,7 +15,7 @@ Partial Friend NotInheritable Class GridSolver
     Private Sub Generate()
 
         'first record all definites
-        ReDim Codes(130)
+        ReDim Codes(Max(130, _extraCount + 3 * Capacity + 9 * Capacity * Capacity))
         Int47 = 0
         If (_extraCount > 0) Then
             For Int102 = 1 To _extraCount
