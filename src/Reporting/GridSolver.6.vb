@@ -126,6 +126,7 @@ SearchRound:
                 ' term after the earlier kept ones. Example: 100 then 80 gives 20.
                 Delta = Double49 - DoubleMatrix3(Int60, ColumnAnchor)
                 ' A small Delta zeroes only DoubleArray2; it is still added to the sums below.
+                DoubleArray2(IndexCursor) = Delta
                 If Delta < GlobalSettings.ChartScale Then DoubleArray2(IndexCursor) = 0.0#
                 CurrentCode = Codes(IndexCursor)
                 If (Left(CurrentCode, 1) = StringTable.ReadString(306732)) Then
