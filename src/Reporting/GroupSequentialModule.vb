@@ -563,7 +563,12 @@ Module GroupSequentialModule
                 ' as in the source.
                 If Not .Del Is Nothing Then s.Del = CType(.Del.Clone, PowerSpendType()) '  Array Of Powers For Deltas (Standarized)
                 If Not .DeltaCI Is Nothing Then s.DeltaCI = CType(.DeltaCI.Clone, Double())
+                If Not .DeltaCI2 Is Nothing Then s.DeltaCI2 = CType(.DeltaCI2.Clone, Double()) ' 2nd CI Delta
                 s.Delta0 = .Delta0 ' Standarized Value For No Difference In Means
+                s.Delta02 = .Delta02 ' Standarized Value For No Difference In Means
+                s.DeltaOneStar = .DeltaOneStar ' Delta For 1 Star
+                s.DeltaTwoStar = .DeltaTwoStar ' Delta For 2 Star
+                s.DeltaThreeStar = .DeltaThreeStar ' Delta For 3 Star
                 s.NumDels = .NumDels
                 s.Diff = .Diff  ' Difference Of Means In User Level Terms
                 s.Drift = .Drift  ' Drift (Standarized Effect) Size (Standarized)
@@ -601,12 +606,16 @@ Module GroupSequentialModule
                 s.Nt1 = CType(.Nt1.Clone, NormalityTests.NormTestType)   ' Type For Storage Of Normality Test Results(Group 1)
                 s.Nt2 = CType(.Nt2.Clone, NormalityTests.NormTestType)   ' Type For Storage Of Normality Test Results(Group 2)
                 s.NumPlots = .NumPlots  ' Number Of X1 And X2 (Times)
+                s.PPwr = .PPwr  ' Prior Power
                 s.PValueL = .PValueL  ' LCL P-Value
                 s.PValueU = .PValueU  ' UCL P-Value
                 s.PValueB = .PValueB  ' Borth CL P-Value
                 s.CILevelL = .CILevelL  ' LCL Confidence Level
                 s.CILevelU = .CILevelU  ' UCL Confidence Level
                 s.CILevelB = .CILevelB  ' Borth CL Confidence Level
+                s.CILevelB2 = .CILevelB2  ' Borth CL Confidence Level
+                s.PValueLowerOrUpper = .PValueLowerOrUpper  ' Lower(1) Or Uppper(2) Bound For Pvalue & SSDdiff
+                s.PValueLowerOrUpper2 = .PValueLowerOrUpper2  ' R1 Or R2 For Test Statitics
                 s.RTest = CType(.RTest.Clone, TslsDefinitions.T2Type)   ' T2Type For Normality Test Results
                 s.Sides = .Sides  ' 1 Sided Or 2 Sided
                 s.TT = CType(.TT.Clone, Ttest2TwoMeansType)   ' Results Sturcture For Two T-Tests
