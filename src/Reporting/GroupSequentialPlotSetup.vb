@@ -2790,6 +2790,7 @@ Module GroupSequentialPlotSetup
                 TmpS.X2 = CType(Me.X2.Clone, Double())
             End If
 
+            TmpS.DifferenceMeasurement = CType(Me.DifferenceMeasurement.Clone, GSMeasurementType)
             TmpS.XMeasurement = CType(Me.XMeasurement.Clone, GSMeasurementType)
             TmpS.YMeasurement = CType(Me.YMeasurement.Clone, GSMeasurementType)
 
