@@ -283,7 +283,7 @@ Namespace Reporting
                         ' Change to an F statistic
                         fValue = results(omit).T2Omit / (count - 1.0# + results(omit).t2)
                         fValue = fValue * (count - numXs)
-                        results(omit).T2OmitProb = 1.0# - DistributionFunctions.FDistributionCdf(fValue, 1.0#, count - numXs - 1.0#)
+                        results(omit).T2OmitProb = 1.0# - DistributionFunctions.FDistributionCdf(fValue, 1.0#, count - numXs)
                     Else
                         ' Throw away the group.
                         results(omit).T2Omit = -1.7E+308
@@ -342,6 +342,13 @@ Namespace Reporting
             ' Initialize variables
             data.t2.T2MCSProb = 1
             data.t2.T2MCSCnt = 1
+            If data.NumXs > 1 Then
+                data.t2.T2MCCProb = 1
+                data.t2.T2MCCCnt = 1
+            Else
+                data.t2.T2MCCProb = 0
+                data.t2.T2MCCCnt = 0
+            End If
 
             For sample = 0 To data.NumXs
                 data.t2.T2MCProb(sample) = 1
@@ -433,6 +440,7 @@ Namespace Reporting
 
             ReDim rejected(numXs)
             ReDim seq(numXs)
+            contrastRejected = 0
 
             ' Allocate Variables passed.
             ans = data.G(0).N
