@@ -115,9 +115,9 @@ Module GuideNavigator
                     Case 0
                         result = itemResult
                     Case 1 'AND
-                        result = result + itemResult
-                    Case Else
                         result = result * itemResult
+                    Case Else
+                        result = result + itemResult
                 End Select
             End With
         Next
@@ -166,10 +166,11 @@ Module GuideNavigator
                     ' in uppercase.
                     lineText = UCase(lines(lineIndex))
 
-                    ' Only the text before the first "IF " is kept, so "SHOW 12 IF X" becomes
-                    ' "SHOW 12". A line that starts with "IF " gets an empty first letter and adds
-                    ' no group.
+                    ' Except on a THEN line, only the text before the first "IF " is kept, so
+                    ' "SHOW 12 IF X" becomes "SHOW 12". A line that starts with "IF " gets an
+                    ' empty first letter and adds no group.
                     ifPos = InStr(lineText, "IF ")
+                    If Left(Trim(lineText), 1) = "T" Then ifPos = 0
                     Select Case ifPos
                         Case 1
                             lineText = ""
@@ -184,8 +185,9 @@ Module GuideNavigator
                             firstLetter = Left(lineText, 1)
                     End Select
 
-                    ' The first letter picks the command. Each match adds one group at the next
-                    ' StatementCount.
+                    If Left(Trim(lineText), 9) = "STOP SIGN" Then firstLetter = "SS"
+                    ' The first letter picks the command, with "SS" for a STOP SIGN line. Each
+                    ' match adds one group at the next StatementCount.
                     Select Case firstLetter
                         Case "S" 'SHOW
 
@@ -209,7 +211,7 @@ Module GuideNavigator
                             With state.Groups(state.StatementCount)
                                 .ObjectIndex = lineText
                             End With
-                        Case "S" 'STOP SIGN
+                        Case "SS" 'STOP SIGN
 
                             state.StatementCount = state.StatementCount + 1
                             removeText = "STOP SIGN "
@@ -395,7 +397,7 @@ Module GuideNavigator
     Public Sub RunProcedure(ByRef mode As Integer, ByRef state As Reporting2.GuideState, ByRef panelObjects() As Reporting2.PanelObjType, ByRef panel As PanelFrm)
         ' Steps forward from state.CurrentIndex, skipping groups until one stops the walk. A SHOW
         ' or type 11 group whose object is enabled gets highlight and focus. An IF group, or a met
-        ' type 14 group, halts. The loop does not check StatementCount itself.
+        ' type 14 group, halts. The walk also stops at the last group.
         Dim groupIndex, advance As Integer
         Dim result As Integer
         Dim savedColor As System.Drawing.Color
@@ -487,7 +489,7 @@ Module GuideNavigator
                         state.Halted = 1
                     End If
             End Select
-        Loop Until advance <> 1
+        Loop Until advance <> 1 Or state.CurrentIndex >= state.StatementCount
     End Sub
 
 
