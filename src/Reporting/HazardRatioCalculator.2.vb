@@ -614,7 +614,7 @@ Partial Module HazardRatioCalculator
                 For CurrT = 1 To k.NumRelTimes
                     TimeTarg = k.RelTimes(CurrT)
 
-                    ' t2 is reallocated once per time, not once per group.
+                    ' t2 is reallocated once per time and again for each group.
                     ReDim t2(8)
                     For Curr2 = 1 To k.NumGroups
                         If (J1 = 0) Then
@@ -638,6 +638,7 @@ Partial Module HazardRatioCalculator
                         j2 = k.GOrder(Curr2)
                         k.GroupCount = j2
 
+                        ReDim t2(8)
                         FracT = 0.0#
                         Risk1 = 0.0#
 
