@@ -369,6 +369,9 @@ Namespace Reporting
 
                             'Z = 0 and ZS = 0 (if there are no risk);
                             '   otherwise create summary statistics for this time point.
+                            ReDim .Z(NGroups)
+                            ReDim .ZS(NGroups, NGroups)
+
                             If Risk(0) > 0 Then
                                 '  Construct N across groups for the hypergeometric distribution.
                                 '  Calculate the CMH value before adjusting the risk set.
@@ -381,9 +384,6 @@ Namespace Reporting
                                 Else
                                     CMH = Deaths(0)
                                 End If
-
-                                ReDim .Z(NGroups)
-                                ReDim .ZS(NGroups, NGroups)
 
                                 For G1 = 1 To NGroups
                                     For G2 = 1 To NGroups
