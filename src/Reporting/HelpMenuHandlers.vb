@@ -172,6 +172,7 @@ Namespace Reporting
         Public Sub OnCurrentsItemSelected(ByVal d As Object, ByVal e As EventArgs)
             Dim selectedindex As Integer
             selectedindex = CType(d, RenlevoControls.DropDownButtonOrange).SelectedIndex
+            If selectedindex = -1 Then Exit Sub
             OnFavoriteItemClicked(My.Forms.GrdFrm.CurrentsList.Items(selectedindex), e)
         End Sub
         ''' <summary>
@@ -219,6 +220,7 @@ Namespace Reporting
 
         Public Sub OnRecentItemSelected(ByVal d As Object, ByVal e As EventArgs)
             Dim selectedindex As Integer = CType(d, RenlevoControls.DropDownButtonOrange).SelectedIndex
+            If selectedindex = -1 Then Exit Sub
             My.Forms.GrdFrm.RecentList.Items(selectedindex).PerformClick()
         End Sub
 
@@ -321,20 +323,25 @@ Namespace Reporting
 
                 Case My.Forms.PanelForm.Menu_Window_PASSHome.Name
                     ShowPassForm()
+                    RangeSolver.ShowDefaultCursor()
 
                 Case My.Forms.PanelForm.Menu_Window_Output.Name
                     MenuItemHelper.ActivateOutputFrm()
+                    RangeSolver.ShowDefaultCursor()
 
                 Case My.Forms.PanelForm.Menu_Window_OutputGallery.Name
                     MenuItemHelper.ActivateGalleryFrm()
+                    RangeSolver.ShowDefaultCursor()
 
                 Case My.Forms.PanelForm.Menu_Window_Spreadsheet.Name
                     ChartHelpers.ShowAndRestoreForm(My.Forms.GrdFrm)
+                    RangeSolver.ShowDefaultCursor()
 
                 ' Saved output windows are found by comparing each window caption with the menu
                 ' text. Slot 0 of OpenOutputForms is never checked, and the first matching caption
                 ' wins.
                 Case My.Forms.PanelForm.Menu_Window_OutputSaved1.Name, My.Forms.PanelForm.Menu_Window_OutputSaved2.Name, My.Forms.PanelForm.Menu_Window_OutputSaved3.Name, My.Forms.PanelForm.Menu_Window_OutputSaved4.Name, My.Forms.PanelForm.Menu_Window_OutputSaved5.Name
+                    RangeSolver.ShowDefaultCursor()
                     Dim i As Integer
                     For i = 1 To GlobalSettings.OpenOutputForms.Length - 1
 
@@ -381,6 +388,8 @@ Namespace Reporting
                         Exit Sub
                 End Select
             Catch ex As Exception
+                RangeSolver.ShowDefaultCursor()
+                MsgBox(ex.Message)
             End Try
         End Sub
         ''' <summary>
