@@ -549,13 +549,14 @@ Partial Module HistogramAxis
                                     ' Builds one stepped outline per group. The first bin starts
                                     ' at the baseline, each later bin steps from the previous tip
                                     ' (iPointMax) to its own, and the last bin drops back to the
-                                    ' baseline. Select Case takes the first match, so with a
-                                    ' single bin the outline never returns to the baseline.
+                                    ' baseline. Select Case takes the first match, so a single
+                                    ' bin adds its closing baseline point in the first-bin branch.
                                     Select Case Histo1
                                         Case 1
                                             Call BorderRenderer.AddPolylinePoint(pointCount, YBarMax, FirstY, points) 'Coordinate for left edge of each group line
                                             Call BorderRenderer.AddPolylinePoint(pointCount, YBarMax, iVertBarMax, points)
                                             Call BorderRenderer.AddPolylinePoint(pointCount, YBarMin, iVertBarMin, points)
+                                            If .NumBins = 1 Then Call BorderRenderer.AddPolylinePoint(pointCount, YBarMin, FirstY, points)
                                         Case .NumBins
                                             Call BorderRenderer.AddPolylinePoint(pointCount, YBarMax, iVertBarMax, points)
                                             Call BorderRenderer.AddPolylinePoint(pointCount, YBarMin, iVertBarMin, points)
