@@ -154,15 +154,14 @@ Partial Module HistogramAxis
                            End Select
                      End Select
 
-                     xbar(n, p) = xUpper
-                     ybar(n, p) = yp
-                     xbar(n, p + parms.NumBins) = xLower
-                     ybar(n, p + parms.NumBins) = ybt
+                     xbar(groupNumber, p) = xUpper
+                     ybar(groupNumber, p) = yp
+                     xbar(groupNumber, p + parms.NumBins) = xLower
+                     ybar(groupNumber, p + parms.NumBins) = ybt
 
                      If parms.Histo.ActiveFill Then
-                        ' In stacked mode every bar is filled with the style of group 0, whatever
-                        ' styleIndex is.
-                        Call AxisHelper.FillRectangle(parms.Histo.FillG.Group(0).Transparency, parms.Histo.FillG.Group(0).Fill, xUpper, xLower, yp, ybt, gr)
+                        ' In stacked mode every bar is filled with the style given by styleIndex.
+                        Call AxisHelper.FillRectangle(parms.Histo.FillG.Group(styleIndex).Transparency, parms.Histo.FillG.Group(styleIndex).Fill, xUpper, xLower, yp, ybt, gr)
                      End If
 
                   Next p
