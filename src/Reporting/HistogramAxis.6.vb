@@ -57,7 +57,7 @@ Partial Module HistogramAxis
             DesiredBinUnit = 1.0
         End If
 
-        NumTicks = Range / HistoParms.BinUnitIn
+        NumTicks = Range / DesiredBinUnit
 
         Select Case HistoParms.BinUnitType
 
@@ -126,9 +126,9 @@ Partial Module HistogramAxis
             ' With Range 9 and width 3, 3 + 1 - Epsilon rounds to 4, and the next test drops it to
             ' 3.
             HistoParms.NumBins = CInt((Range / DesiredBinUnit) + 1.0 - Epsilon)
-            ' Zero bins only arise from a negative range. It is treated like the case above: one
+            ' Zero or fewer bins only arise from a negative range. It is treated like the case above: one
             ' bin of width 1.
-            If HistoParms.NumBins = 0 Then
+            If HistoParms.NumBins <= 0 Then
                 DesiredBinUnit = 1.0
                 HistoParms.NumBins = 1
             ElseIf HistoParms.NumBins = 1 Then
