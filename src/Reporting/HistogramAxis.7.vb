@@ -440,6 +440,7 @@ Namespace Reporting
                                                     Case TextLabelStyle.Custom
                                                         TxT.Color = TemplateOption.Legend.TextLabels(0).TxT.Color
                                                     Case TextLabelStyle.Symbol
+                                                        Line = AxisHelper.GetLineFormat(LineF.Border.Line)
                                                         TxT.Color = AxisScaling.GetFillArgb(Line.Fill)
                                                         TxT.Transparency = Line.Transparency
                                                     Case TextLabelStyle.SymbolText
