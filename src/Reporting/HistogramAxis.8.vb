@@ -110,7 +110,13 @@ Partial Module HistogramAxis
             ' falls back to 1.
             If SkipVal <= 0.0# Then SkipVal = 1.0#
             Dim II As Integer = 0
-            ' Steps back from the first bin's lower bound. RefKludge keeps the last value not
+            ' Steps forward from the first bin's lower bound while it is below Minimum.
+            Do While (Axs.Ref.Minimum - TempValue) >= 1.0E-12 And II < 5000
+                II = II + 1
+                TempValue = TempValue + SkipVal
+            Loop
+            II = 0
+            ' Then steps back from there. RefKludge keeps the last value not
             ' below Minimum, so the first tick stays on the bin grid. The 1E-12 allows for
             ' rounding, and the 5000 cap bounds the loop.
             Do While (Axs.Ref.Minimum - TempValue) < 1.0E-12 And II < 5000
