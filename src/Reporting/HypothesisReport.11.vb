@@ -63,7 +63,11 @@ Namespace Reporting
                 result.PValue2 = -1.7E+308
             End If
             ' The overall p-value is the larger of the two one-sided p-values.
-            result.PValue = SpecialFunctions.MaxValue(result.PValue1, result.PValue2)
+            If result.PValue1 <> -1.7E+308 And result.PValue2 <> -1.7E+308 Then
+                result.PValue = SpecialFunctions.MaxValue(result.PValue1, result.PValue2)
+            Else
+                result.PValue = -1.7E+308
+            End If
             If result.CI.Lower <> -1.7E+308 And result.CI.Upper <> -1.7E+308 Then
                 ' Equivalence is declared only when the whole interval lies inside [LowBound,
                 ' UpBound].
