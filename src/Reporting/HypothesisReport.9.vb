@@ -56,8 +56,8 @@ Partial Module HypothesisReport
 		oddsLimits.Lower = Exp(logOdds - z * stdErr)
 		'Calculate the confidence limits around the odds ratio.
 
-		exactLimits.Upper = exactLimits.Upper
-		exactLimits.Lower = exactLimits.Lower
+		exactLimits.Upper = oddsLimits.Upper
+		exactLimits.Lower = oddsLimits.Lower
 
 		'Assign the value of the odds ratio to the log-likelihood so that the value of the odds ratio can be
 		'displayed even in the case of no value positives.
@@ -191,8 +191,8 @@ Partial Module HypothesisReport
 		oddsLimits.Lower = Exp(logOdds - z * stdErr)
 		'Calculate the confidence limits around the odds ratio.
 
-		exactLimits.Upper = exactLimits.Upper
-		exactLimits.Lower = exactLimits.Lower
+		exactLimits.Upper = oddsLimits.Upper
+		exactLimits.Lower = oddsLimits.Lower
 
 		'Assign the value of the odds ratio to the log-likelihood so that the value of the odds ratio can be
 		'displayed even in the case of no value positives.
