@@ -83,12 +83,15 @@ Partial Friend NotInheritable Class ImportForm
                 ' converted.
                 If Microsoft.VisualBasic.Left(transform, 6) = StringTable.ReadString(438591) Then
                     'convert code to string
+                    newTransform = ""
                     ParseRecord(info.Transform, newTransform)
-                    'set new transform code
-                    ProcDataHelpers.HandleSheetAction(newTransform, AppEnums.SettingKey.Six, varNo)
-                    ' Builds a separated list of converted variables, e.g. "3", then "3" +
-                    ' separator + "7".
-                    If _encodingName = "" Then _encodingName = CType(varNo, String) Else _encodingName = _encodingName + StringTable.ReadString(193492) + CType(varNo, String)
+                    If newTransform <> "" Then
+                        'set new transform code
+                        ProcDataHelpers.HandleSheetAction(newTransform, AppEnums.SettingKey.Six, varNo)
+                        ' Builds a separated list of converted variables, e.g. "3", then "3" +
+                        ' separator + "7".
+                        If _encodingName = "" Then _encodingName = CType(varNo, String) Else _encodingName = _encodingName + StringTable.ReadString(193492) + CType(varNo, String)
+                    End If
                 End If
             End If
         Next varNo
