@@ -256,7 +256,8 @@ Partial Friend Class ImportForm
                             End If
 
                             VarInfo.ValueLabel = StringTable.ReadString(387714) & ss & StringTable.ReadString(37224)
-                            ProcDataHelpers.ApplyVarInfoField(AppEnums.SettingKey.Four, ncase, VarInfo)
+                            SVI = System.Array.IndexOf(SourceFile.ImportVar, _columnCount - ncas + ncase)
+                            ProcDataHelpers.ApplyVarInfoField(AppEnums.SettingKey.Four, SVI, VarInfo)
 
                         End If
 
