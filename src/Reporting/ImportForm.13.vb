@@ -323,14 +323,15 @@ ExitSub:
                 For I = 1 To TableTotal
                     If IsNumeric(SourceFile.TablesImportedName(I - 1)) Then
                         If CInt(SourceFile.TablesImportedName(I - 1)) <= TableIndexes(TableCount) Then
-                            SourceFile.TablesImported(I - 1) = CInt(SourceFile.TablesImportedName(I - 1))
+                            SourceFile.TablesImported(SourceFile.NumTablesImported) = CInt(SourceFile.TablesImportedName(I - 1))
                             SourceFile.NumTablesImported = SourceFile.NumTablesImported + 1
                         End If
                     Else
                         For J = 1 To TableCount
                             If UCase(_columnNames(TableIndexes(J) - 1)) = UCase(SourceFile.TablesImportedName(I - 1)) Then
-                                SourceFile.TablesImported(I - 1) = J
+                                SourceFile.TablesImported(SourceFile.NumTablesImported) = J
                                 SourceFile.NumTablesImported = SourceFile.NumTablesImported + 1
+                                Exit For
                             End If
                         Next J
                     End If
