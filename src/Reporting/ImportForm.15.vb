@@ -152,8 +152,9 @@ Partial Friend NotInheritable Class ImportForm
 				   Format(Err.Number, "") & StringTable.ReadString(50523) & _
 				   ErrorToString(Err.Number))
 			HasError = True
+		Finally
+			_reader.Close()
 		End Try
-		_reader.Close()
 
 	End Sub
 
@@ -168,6 +169,7 @@ Partial Friend NotInheritable Class ImportForm
 
 		Dim LastVarNumInObs As Integer
 		Dim Lind1 As Integer
+		Dim VarOffset As Integer
 		Try
 			If Not d Then
 
@@ -201,11 +203,12 @@ Partial Friend NotInheritable Class ImportForm
 					End If
 
 					LastVarNumInObs = 1
+					VarOffset = 0
 					For Lind1 = 1 To SourceFile.LinesPerObs
 						Call _reader.ReadLineInto(TextFile)
 
 						For Pos = 1 To FieldCounts(Lind1)
-							Ind2 = Pos + FieldCounts(Lind1 - 1)
+							Ind2 = Pos + VarOffset
 							If SourceFile.ImportVar.Contains(Ind2) = True Then
 								' The target column is the zero-based position in ImportVar, so
 								' only selected variables are written, in ImportVar order.
@@ -213,6 +216,7 @@ Partial Friend NotInheritable Class ImportForm
 								Call ProcDataHelpers.WriteCellText(Trim(Mid(TextFile, FieldStarts(Lind1, Pos), FieldLengths(Lind1, Pos))), ObsNum, LastVarNumInObs)
 							End If
 						Next
+						VarOffset = VarOffset + FieldCounts(Lind1)
 
 						' Stops at end of text part-way through an observation, so a partial last
 						' record is still written.
