@@ -76,6 +76,7 @@ Partial Friend NotInheritable Class ImportForm
 					AppHost.Forms.GetActiveForm().EnsureRowCount(ImportRange.Status, 1000)
 
 					StatTransferNative.OpenRecordFile(ImportRange)
+					Try
 					ReDim n(ImportRange.Revision)
 					If (SourceFile.NumVarsToImport = 0) Then
 						SourceFile.NumVarsToImport = ImportRange.Revision
@@ -95,7 +96,9 @@ Partial Friend NotInheritable Class ImportForm
 							WriteVariableInfo(m, n(g), True)
 						End If
 					Next
-					StatTransferNative.SaveAndCloseRecord(ImportRange, 2)
+					Finally
+						StatTransferNative.SaveAndCloseRecord(ImportRange, 2)
+					End Try
 					ProcDataHelpers.UpdateAllCells(True)
 					For g = 1 To ImportRange.Revision
 						If (SourceFile.ImportVar.Contains(g)) Then
