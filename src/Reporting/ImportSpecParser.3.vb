@@ -95,8 +95,8 @@ Partial Module ImportSpecParser
                 If GlobalSettings.CurrentDataSetInfo.ShowPrompt Then
                     ' The choice is written as its integer value. Only when it equals Mixed are
                     ' the 78222 string and the name list appended inside the same quoted field.
-                    PageTxt = PageTxt & StringTable.ReadString(50523) & ListSamples.Quote(CStr(CInt(GlobalSettings.CurrentDataSetInfo.TextVarNames)) & If(GlobalSettings.CurrentDataSetInfo.TextVarNames = AppEnums.DefaultChoice.Mixed, StringTable.ReadString(78222) & GlobalSettings.CurrentDataSetInfo.TextVarNameList, ""), False)
-                    PageTxt = PageTxt & StringTable.ReadString(50523) & ListSamples.Quote(CStr(CInt(GlobalSettings.CurrentDataSetInfo.Header)) & If(GlobalSettings.CurrentDataSetInfo.Header = AppEnums.DefaultChoice.Mixed, StringTable.ReadString(78222) & GlobalSettings.CurrentDataSetInfo.HeaderName, ""), False)
+                    PageTxt = PageTxt & ListSamples.Quote(CStr(CInt(GlobalSettings.CurrentDataSetInfo.TextVarNames)) & If(GlobalSettings.CurrentDataSetInfo.TextVarNames = AppEnums.DefaultChoice.Mixed, StringTable.ReadString(78222) & GlobalSettings.CurrentDataSetInfo.TextVarNameList, ""), False) & StringTable.ReadString(50523)
+                    PageTxt = PageTxt & ListSamples.Quote(CStr(CInt(GlobalSettings.CurrentDataSetInfo.Header)) & If(GlobalSettings.CurrentDataSetInfo.Header = AppEnums.DefaultChoice.Mixed, StringTable.ReadString(78222) & GlobalSettings.CurrentDataSetInfo.HeaderName, ""), False) & StringTable.ReadString(50523)
                 End If
 
 
