@@ -23,11 +23,10 @@ Partial Friend NotInheritable Class ControlChartBuilder3
 
                 'set data sources
                 If _chartParams.PrimaryFlag = 0 Then
-                    Call ChartPresets.AddDataPointWithLabels(_segmentIndex2, _segments(_segmentIndex2).EwmaRbar, -1.7E+308, -1.7E+308, True, QCPlotData(1).Groups(1), _segments(_segmentIndex2).Xruns, _categoryLabels(_segmentIndex2), _rowLabels(_segmentIndex2))
+                    Call ChartPresets.AddDataPointWithLabels(_segmentIndex2, _segments(_segmentIndex2).EwmaRbar, -1.7E+308, -1.7E+308, True, QCPlotData(1).Groups(1), _segments(_segmentIndex2).Rruns, _categoryLabels(_segmentIndex2), _rowLabels(_segmentIndex2))
                 Else
                     ' Here a point is flagged only when it falls outside its own segment's limits;
-                    ' in the branch above every point is flagged and Xruns is used instead of
-                    ' Rruns.
+                    ' in the branch above every point is flagged.
                     Call ChartPresets.AddDataPointWithLabels(_segmentIndex2, _segments(_segmentIndex2).EwmaRbar, -1.7E+308, -1.7E+308, (_segments(_segmentIndex2).EwmaRbar > _segments(_segmentIndex2).ErLimits.Upper Or _segments(_segmentIndex2).EwmaRbar < _segments(_segmentIndex2).ErLimits.Lower), QCPlotData(1).Groups(1), _segments(_segmentIndex2).Rruns, _categoryLabels(_segmentIndex2), _rowLabels(_segmentIndex2))
                 End If
 
