@@ -510,7 +510,11 @@ Namespace Reporting
                 _maxRetries = _columnWidth
 
                 ReDim Preserve _factorLevels(_columnWidth)
-                _factorLevels(_columnWidth) = _columnFactors(1)
+                If _chartParams.PointLabelVar > 0 Then
+                    _factorLevels(_columnWidth) = _columnFactors(1)
+                Else
+                    _factorLevels(_columnWidth) = _nestedFactors(1)
+                End If
             End If
 
             ReDim _labelTexts(_columnWidth)
@@ -591,7 +595,7 @@ Namespace Reporting
 
             ' The last column holds labels, so it is switched to text and takes the label
             ' variable's format when one is defined.
-            If _chartParams.LabelVar > 0 Or _chartParams.PointLabelVar > 0 Then
+            If _chartParams.LabelVar > 0 Or _chartParams.PointLabelVar > 0 Or _chartParams.PointLabelUpperVar > 0 Then
                 _cellValueTypes(_columnWidth).InternalType = ZENDEZO.Enums._InternalType.Text
                 If Len(_variableInfo.Format) > 0 Then
                     _cellValueTypes(_columnWidth).Format = _variableInfo.Format
