@@ -788,7 +788,7 @@ Partial Friend NotInheritable Class ControlChartBuilder3
 
                _hatMatrix(_segmentIndex, 2) = 0.0#
 
-               If ((_sampleCounts(_segmentIndex) > 0.0#)) Then
+               If ((_sampleCounts(_segmentIndex) > 1.0#)) Then
                   _sampleMeans(_segmentIndex) = _sampleMeans(_segmentIndex) / _sampleCounts(_segmentIndex)
 
                   ' Variance from running sums: values 2, 4 and 6 give a sum of squares of 56 and
