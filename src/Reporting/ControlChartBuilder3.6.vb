@@ -95,6 +95,8 @@ Partial Friend NotInheritable Class ControlChartBuilder3
 
                             If _chartParams.Sigma(_segmentIndex) > 0 Then
                                 _learningRate = (_dampingFactor - _chartParams.Mean(_segmentIndex)) / _chartParams.Sigma(_segmentIndex)
+                            Else
+                                _learningRate = 0.0
                             End If
                             ' The standardized value picks a frequency slot. For example, z = 0
                             ' gives Int(550) \ 100 = 5 and z = -1.2 gives 430 \ 100 = 4, so each
@@ -198,10 +200,10 @@ NextNextx:  Next
 
                     End If
 
-                    If _chartParams.capcount(_segmentIndex) > 1.0 AndAlso _chartParams.capcount(_segmentIndex) <> 3.0 Then
+                    If _chartParams.capcount(_segmentIndex) > 3.0 Then
                         _dataScale = _chartParams.capcount(_segmentIndex) - 1.0
                         ' This is an approximate variance of Cpk, with n = capcount and n - 1 in
-                        ' _dataScale. capcount 3 is skipped, as _dataScale - 2 would then be zero.
+                        ' _dataScale. capcount > 3 keeps _dataScale - 2 positive before dividing.
                         _plotHeight = _chartParams.cpk(_segmentIndex) * _chartParams.cpk(_segmentIndex) / (2.0 * (_dataScale - 2.0)) * (1.0 + 6.0 / _dataScale)
                         _plotHeight = _plotHeight + _dataScale / (9.0 * (_dataScale - 2.0)) / _chartParams.capcount(_segmentIndex)
                         _chartScale = DistributionFunctions.NormalQuantile(_yOffset / 2.0)
