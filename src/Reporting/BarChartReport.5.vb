@@ -105,6 +105,8 @@ Partial Friend NotInheritable Class BarChartReport
 
 								If _parameters.Sigma(CapIndex) > 0.0# Then
 									_elapsedTime = (_thresholdA - _parameters.Mean(CapIndex)) / _parameters.Sigma(CapIndex)
+								Else
+									_elapsedTime = 0.0#
 								End If
 
 								' Maps the z score to a histogram slot by flooring z*100+550 and
@@ -213,7 +215,7 @@ Partial Friend NotInheritable Class BarChartReport
 						_parameters.cpk(CapIndex) = _parameters.cpk2(CapIndex)
 					End If
 
-					If _parameters.capcount(CapIndex) > 1 AndAlso _parameters.capcount(CapIndex) <> 3 Then
+					If _parameters.capcount(CapIndex) > 3 Then
 						_plotHeight = _parameters.capcount(CapIndex) - 1
 						' Approximate Cpk confidence half-width, using n - 1 degrees of freedom
 						' from the observations kept in this segment.
