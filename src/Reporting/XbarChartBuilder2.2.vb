@@ -362,6 +362,7 @@ Partial Friend NotInheritable Class XbarChartBuilder2
       End If
       ' Change Type to text for the PointLabel variable
       If _chartParams.PointLabelVar > 0 Then
+         Call ProcDataHelpers.ReadVarInfoFromActiveSheet(AppEnums.SettingKey.Three, _chartParams.PointLabelVar, _varInfo)
          _primaryValues(_predictedCount).InternalType = ZENDEZO.Enums._InternalType.Text
          If Len(_varInfo.Format) > 0 Then
             _primaryValues(_predictedCount).Format = _varInfo.Format
