@@ -411,6 +411,7 @@ L0:     ' get other plot parms
             End If
         End If
         If _parms.PointLabelVar > 0 Then
+            ProcDataHelpers.ReadVarInfoFromActiveSheet(AppEnums.SettingKey.Three, _parms.PointLabelVar, _varInfo)
             _valueItems(_viewportX).InternalType = Enums._InternalType.Text ' add for hover
             If Len(_varInfo.Format) > 0 Then
                 _valueItems(_viewportX).Format = _varInfo.Format
