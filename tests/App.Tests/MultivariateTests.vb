@@ -3,7 +3,8 @@
 ''' PanelFrm dispatches it): a column for each list typed into the data window, the procedure
 ''' window's panel naming them, and the report window showing each canonical pair's correlation,
 ''' its eigenvalue, the F test of it and what remains, and Wilks' lambda. The K-means clustering
-''' (procedure 8, StatsReport): each cluster's mean and the F test of the clustering.
+''' (procedure 8, StatsReport): each cluster's mean and the F test of the clustering. The
+''' correlation procedure (431, CorrelationAnalysis): the titles of its matrices.
 ''' </summary>
 Public Class MultivariateTests
 
@@ -107,6 +108,30 @@ Public Class MultivariateTests
         Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
         Assert.Contains("1.3333338.333333", report)
         Assert.Contains("73.50.3333333220.50.000119", report)
+    End Sub
+
+    <Fact>
+    Public Sub RankCorrelationMatrixIsTitledAsTheRankMatrix()
+        ' Procedure 431 on column 1 with the matrices (51) of the Pearson (52) and the rank (53)
+        ' correlations: the second table's cells come from CorrS, so it is titled as the S matrix,
+        ' like the other rank tables, not as the P matrix.
+        ProcedureRun.TypeColumns({1, 2, 3, 4, 5, 6})
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(111)
+        panel.PanelObjects(1).V(0) = "1"
+        panel.PanelObjects(2).V(0) = ""
+        panel.PanelObjects(39).V(0) = ""
+        For Each slot As Integer In {51, 52, 53}
+            panel.PanelObjects(slot).V(0) = 1
+        Next
+
+        Dim procId As Integer = 431
+        Dim newProc As New CorrelationAnalysis
+        newProc.BuildCorrelationReport(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("Correlation Matrix (S)", report)
+        Assert.DoesNotContain("(P)", report)
     End Sub
 
 End Class
