@@ -307,7 +307,7 @@ Partial Friend NotInheritable Class CorrelationMatrixBuilder2
                         Else
                             _pointSeries(_startIndex).CorrelationMatrix(_precision, _phase) = _pointSeries(_startIndex).CorrelationMatrix(_precision, _phase) + _gridCells(_step).Strength
                             If _precision <> _phase Then
-                                _pointSeries(_startIndex).CovarianceMatrix(_phase, _precision) = _pointSeries(_startIndex).CovarianceMatrix(_precision, _phase)
+                                _pointSeries(_startIndex).CorrelationMatrix(_phase, _precision) = _pointSeries(_startIndex).CorrelationMatrix(_precision, _phase)
                             End If
                         End If
                     End If
