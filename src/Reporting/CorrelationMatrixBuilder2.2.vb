@@ -261,7 +261,7 @@ Namespace Reporting
             _plotStyle.Batches = CInt(_panelObjects(122).V(0))
             _plotStyle.Blocks = CInt(_panelObjects(123).V(0))
             _plotStyle.Passes = CInt(_panelObjects(124).V(0))
-            _plotStyle.Reps = CInt(_panelObjects(19).V(0))
+            _plotStyle.Reps = CInt(_panelObjects(130).V(0))
             _plotStyle.Trials = CInt(_panelObjects(131).V(0))
 
             If _plotStyle.Burnin <> 0 Then
