@@ -100,7 +100,7 @@ Namespace Reporting
                 End If
                 ' LogLike0 is the log-likelihood at the starting coefficients, taken before any
                 ' update.
-                If CoxReg.Iterations = 1 Then CoxReg.LogLike0 = CoxReg.LogLike
+                If CoxReg.Iterations = 1 AndAlso LoopFlag = 0 Then CoxReg.LogLike0 = CoxReg.LogLike
 
 
                 'step 11 form Inv var
