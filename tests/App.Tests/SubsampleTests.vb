@@ -10,9 +10,10 @@ Public Class SubsampleTests
     ''' The slots the entry reads: the break variable 2 (1) with equal weights (2 = 0), one sample
     ''' (4), the random seed 0.5 (24), the single variable 1 (5 = 1, 6), the sample size (8), two
     ''' columns with index labels and fixed weights (9 to 13), no output columns (29 = 0), the table
-    ''' of each sample (26) with the break values (27) and the rows (28). Gives the report text.
+    ''' of each sample (26) with the break values (27) and the rows (28), and the sort (17) by the
+    ''' key given (18) when one is. Gives the report text.
     ''' </summary>
-    Private Shared Function RunSubsample(ByVal procId As Integer, ByVal size As String) As String
+    Private Shared Function RunSubsample(ByVal procId As Integer, ByVal size As String, Optional ByVal sortKey As Integer = -1) As String
         Dim grid As ZENDEZO.GrdFrm = ProcedureRun.NewDataFile()
         For row As Integer = 0 To 5
             grid.Sheet.SetValue(row, 0, CDbl(10 * (row + 1)))
@@ -34,6 +35,10 @@ Public Class SubsampleTests
         panel.PanelObjects(26).V(0) = 1
         panel.PanelObjects(27).V(0) = 1
         panel.PanelObjects(28).V(0) = 1
+        If sortKey >= 0 Then
+            panel.PanelObjects(17).V(0) = 1
+            panel.PanelObjects(18).V(0) = sortKey
+        End If
 
         Dim newProc As New ReportBuilder5
         newProc.PrintPanel(procId, panel.PanelObjects, panel)
@@ -53,6 +58,19 @@ Public Class SubsampleTests
         Next
         rows.Sort()
         Assert.Equal({1, 2, 3, 4, 5, 6}, rows.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub SortByPercentWithoutColumnsKeepsTheDrawnCases()
+        ' Without a column factor (512) the percent key (2) has nothing to sort on, so a sample of
+        ' 3 of the 6 cases lists 3 distinct rows, each with its own value.
+        Dim report As String = RunSubsample(512, "3", 2)
+        Dim rows As New List(Of Integer)
+        For Each found As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(report, "\], ([1-3])([1-6])([1-6]0)(?=\])")
+            Assert.Equal(10 * CInt(found.Groups(2).Value), CInt(found.Groups(3).Value))
+            rows.Add(CInt(found.Groups(2).Value))
+        Next
+        Assert.Equal(3, rows.Distinct().Count())
     End Sub
 
     ''' <summary>
