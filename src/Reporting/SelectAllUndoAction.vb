@@ -202,6 +202,7 @@ Friend NotInheritable Class SelectAllUndoAction
                 End If
             Else
                 ' An invalid range stops the restore, and later ranges are not pasted back.
+                AppHost.ActiveDataFactory.GetActiveForm().AddNoteSelection = False
                 Return False
             End If
         Next num3
