@@ -1272,7 +1272,7 @@ RestoreLabels:
         '     Loop through each group, group data lies between groups
         '
 
-        If Dendro.Dendro.ShowClusterFill = 1 Then
+        If Dendro.Dendro.ShowClusterFill = 1 Or Dendro.Dendro.ShowNonClusterFill = 1 Then
             ' Shading spans the whole distance axis from Min to Max, regardless of the join
             ' heights.
             iy2 = CInt(Dendro.Meta.Min(Dendro.Meta.YAxisIndex) * Dendro.Meta.Slope(Dendro.Meta.YAxisIndex) + Dendro.Meta.Intercept(Dendro.Meta.YAxisIndex))
