@@ -6,7 +6,8 @@
 ''' a stratum mean with its standard error, and the test table's probability. The simple linear
 ''' regression (procedure 153, RegressionReport7): its fit, and the residual statistics built from
 ''' each row's diagnostics. The life-data regression (procedure 263, LifeDataAnalyzer): a
-''' lognormal fit of failure times on a predictor.
+''' lognormal fit of failure times on a predictor. The loess smooth of the regression and the
+''' scatter plots (CurveFitting.ComputeLoessValue, as they call it).
 ''' </summary>
 Public Class RegressionTests
 
@@ -240,6 +241,20 @@ Public Class RegressionTests
         Assert.Contains("0.3822705", report)
         Assert.Contains("0.7223538", report)
         Assert.Contains("0.2424911", report)
+    End Sub
+
+    <Fact>
+    Public Sub LoessOfDegreeTwoFollowsAQuadraticExactly()
+        ' y = x^2 on x = 1 to 7, all seven points in the neighbourhood and no robust passes: the
+        ' weighted local quadratic passes through every point, so at x = 2.5 it gives 6.25.
+        Dim xs() As Double = {0, 1, 2, 3, 4, 5, 6, 7}
+        Dim ys() As Double = {0, 1, 4, 9, 16, 25, 36, 49}
+        Dim loess As ColorPalette.LoessType
+        loess.N = 7
+        loess.Q = 7
+        loess.P = 2
+        loess.X = 2.5
+        Assert.Equal(6.25, CurveFitting.ComputeLoessValue(loess, xs, ys), 9)
     End Sub
 
 End Class
