@@ -95,15 +95,15 @@ Namespace Reporting
                         If .ResidualStatsValue.SD2 > 0 And .ResidualStatsValue.SD1 > 0 Then
                             ' 6.28318530717958 is 2π and 12.56637061435916 is 4π. Both SDs must be
                             ' positive or these divisions fail, so SE falls back to 0.
-                            .ResidualStatsValue.DerivDelta = expTerm * massBetween / Math.Sqrt(6.28318530717958 * varFactor * .ResidualStatsValue.SD2 * .ResidualStatsValue.SD2)
+                            .ResidualStatsValue.DerivDelta = expTerm * massBetween / Math.Sqrt(6.28318530717958 * varFactor * If(options.Bins = 1, .ResidualStatsValue.SD2, .ResidualStatsValue.SD1) ^ 2)
                             .ResidualStatsValue.DerivSd1 = expTerm * (lowerDensity - upperDensity) / (12.56637061435916 * varFactor * .ResidualStatsValue.SD1 * .ResidualStatsValue.SD2)
                             .ResidualStatsValue.DerivSd1 = .ResidualStatsValue.DerivSd1 - .ResidualStatsValue.Delta * .ResidualStatsValue.SdRatio * expTerm * massBetween / (2 * .ResidualStatsValue.SD1 * .ResidualStatsValue.SD2 * Math.Sqrt(6.28318530717958) * varFactor ^ 1.5)
                             ' This line reuses DerivDelta and DerivSd1, so it must stay after
                             ' them.
-                            .ResidualStatsValue.DerivSd2 = -.ResidualStatsValue.Delta / (2 * .ResidualStatsValue.SD2) * .ResidualStatsValue.DerivDelta - .ResidualStatsValue.SdRatio * .ResidualStatsValue.SdRatio * .ResidualStatsValue.DerivSd1
+                            .ResidualStatsValue.DerivSd2 = -.ResidualStatsValue.Delta / (2 * If(options.Bins = 1, .ResidualStatsValue.SD2, .ResidualStatsValue.SD1)) * .ResidualStatsValue.DerivDelta - .ResidualStatsValue.SdRatio * .ResidualStatsValue.SdRatio * .ResidualStatsValue.DerivSd1
                             ' Delta-method SE: each squared derivative is weighted by the variance
                             ' of its input. Abs keeps Sqrt from returning NaN.
-                            .ResidualStatsValue.SE = Math.Sqrt(Math.Abs(.ResidualStatsValue.DerivDelta * .ResidualStatsValue.DerivDelta * varMean + .ResidualStatsValue.DerivSd1 * .ResidualStatsValue.DerivSd1 * varSd1 + .ResidualStatsValue.DerivSd2 * .ResidualStatsValue.DerivSd2 * varSd2))
+                            .ResidualStatsValue.SE = Math.Sqrt(Math.Abs(.ResidualStatsValue.DerivDelta * .ResidualStatsValue.DerivDelta * varMean + .ResidualStatsValue.DerivSd1 * .ResidualStatsValue.DerivSd1 * If(options.Bins = 1, varSd1, varSd2) + .ResidualStatsValue.DerivSd2 * .ResidualStatsValue.DerivSd2 * If(options.Bins = 1, varSd2, varSd1)))
                         Else
                             .ResidualStatsValue.SE = 0
                         End If
@@ -272,8 +272,8 @@ Namespace Reporting
                                 ' Delta-method covariance between the two level estimates, built
                                 ' like the SE in the first pass.
                                 .TestStatistic = groups(group1).Groups(level1).ResidualStatsValue.DerivDelta * groups(group1).Groups(level2).ResidualStatsValue.DerivDelta * covMean
-                                .TestStatistic = .TestStatistic + groups(group1).Groups(level1).ResidualStatsValue.DerivSd1 * groups(group1).Groups(level2).ResidualStatsValue.DerivSd1 * covSd1
-                                .TestStatistic = .TestStatistic + groups(group1).Groups(level1).ResidualStatsValue.DerivSd2 * groups(group1).Groups(level2).ResidualStatsValue.DerivSd2 * covSd2
+                                .TestStatistic = .TestStatistic + groups(group1).Groups(level1).ResidualStatsValue.DerivSd1 * groups(group1).Groups(level2).ResidualStatsValue.DerivSd1 * If(options.Bins = 1, covSd1, covSd2)
+                                .TestStatistic = .TestStatistic + groups(group1).Groups(level1).ResidualStatsValue.DerivSd2 * groups(group1).Groups(level2).ResidualStatsValue.DerivSd2 * If(options.Bins = 1, covSd2, covSd1)
                                 ' This is the product of both transform slopes' denominators,
                                 ' giving 4B²/((B² − E1²)(B² − E2²)). When it is not positive, the
                                 ' transformed covariance is taken as 0.
