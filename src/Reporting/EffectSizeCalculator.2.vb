@@ -96,15 +96,15 @@ Namespace Reporting
                         ' Both bounds open gives exactly 1.
                         cdfDifference = upperCdf - lowerCdf
                         If .ResidualStatsValue.StdDev2 > 0 And .ResidualStatsValue.StdDev1 > 0 Then
-                            .ResidualStatsValue.Gradient1 = expTerm * cdfDifference / Sqrt(6.28318530717958 * ratioTerm * .ResidualStatsValue.StdDev2 * .ResidualStatsValue.StdDev2)
+                            .ResidualStatsValue.Gradient1 = expTerm * cdfDifference / Sqrt(6.28318530717958 * ratioTerm * If(options.Bins = 1, .ResidualStatsValue.StdDev2, .ResidualStatsValue.StdDev1) ^ 2)
                             .ResidualStatsValue.Gradient2 = expTerm * (lowerDensity - upperDensity) / (12.56637061435916 * ratioTerm * .ResidualStatsValue.StdDev1 * .ResidualStatsValue.StdDev2)
                             .ResidualStatsValue.Gradient2 = .ResidualStatsValue.Gradient2 - .ResidualStatsValue.EffectSize * .ResidualStatsValue.StdDevRatio * expTerm * cdfDifference / (2 * .ResidualStatsValue.StdDev1 * .ResidualStatsValue.StdDev2 * Sqrt(6.28318530717958) * Math.Pow(ratioTerm, 1.5))
-                            .ResidualStatsValue.Gradient3 = -.ResidualStatsValue.EffectSize / (2 * .ResidualStatsValue.StdDev2) * .ResidualStatsValue.Gradient1 - .ResidualStatsValue.StdDevRatio * .ResidualStatsValue.StdDevRatio * .ResidualStatsValue.Gradient2
+                            .ResidualStatsValue.Gradient3 = -.ResidualStatsValue.EffectSize / (2 * If(options.Bins = 1, .ResidualStatsValue.StdDev2, .ResidualStatsValue.StdDev1)) * .ResidualStatsValue.Gradient1 - .ResidualStatsValue.StdDevRatio * .ResidualStatsValue.StdDevRatio * .ResidualStatsValue.Gradient2
                             ' Delta method: Gradient1 weights the mean-difference variance, while
                             ' Gradient2 and Gradient3 weight the variances of the two sample
                             ' variances. Abs keeps Sqrt from returning NaN if the sum comes out
                             ' negative.
-                            .ResidualStatsValue.StandardError = Sqrt(Math.Abs(.ResidualStatsValue.Gradient1 * .ResidualStatsValue.Gradient1 * varianceTerm + .ResidualStatsValue.Gradient2 * .ResidualStatsValue.Gradient2 * sd1Variance + .ResidualStatsValue.Gradient3 * .ResidualStatsValue.Gradient3 * sd2Variance))
+                            .ResidualStatsValue.StandardError = Sqrt(Math.Abs(.ResidualStatsValue.Gradient1 * .ResidualStatsValue.Gradient1 * varianceTerm + .ResidualStatsValue.Gradient2 * .ResidualStatsValue.Gradient2 * If(options.Bins = 1, sd1Variance, sd2Variance) + .ResidualStatsValue.Gradient3 * .ResidualStatsValue.Gradient3 * If(options.Bins = 1, sd2Variance, sd1Variance)))
                         Else
                             .ResidualStatsValue.StandardError = 0
                         End If
