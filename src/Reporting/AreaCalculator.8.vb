@@ -150,7 +150,11 @@ Namespace Reporting
             Next
             ' The overall percent divides the correct total by Offsets(0), the count over all
             ' groups.
-            Source = ListSamples.FormatNumberValue(100 * Intercept / PrimaryCell.Offsets(0), OutputPath)
+            If PrimaryCell.Offsets(0) > 0 Then
+                Source = ListSamples.FormatNumberValue(100 * Intercept / PrimaryCell.Offsets(0), OutputPath)
+            Else
+                Source = ""
+            End If
             AutoReportModule.AppendValues(StringTable.ReadString(525888), 0, PrimaryCell.Offsets(0), 0, PrimaryCell.ResultIndexes(0), 0, "", 0, "", 0, Source, 0, ElementKind, "", 0)
             AutoReportModule.ApplyKeepTogetherLayout(ElementKind, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, _Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
         End Sub
