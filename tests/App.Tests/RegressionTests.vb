@@ -168,6 +168,31 @@ Public Class RegressionTests
         AssertInfluenceOfRowOne(report)
     End Sub
 
+    <Fact>
+    Public Sub DurbinWatsonOfTwoCorrelatedRegressorsTakesTheTraceOfTheSquaredProduct()
+        ' Two regressors as a multiple regression hands them over (SolverRoutines.FillDesignMatrix):
+        ' X1 = 1 to 8 and X2 = 2, 1, 4, 3, 6, 5, 8, 7, centred. With A the sums of squares of the
+        ' first differences, M = A (X'X)^-1 is not symmetric. E(d) = (2(n - 1) - tr M) / (n - k - 1)
+        ' = 2.04 and Var(d) = 2 (2(3n - 4) - 2 tr(B (X'X)^-1) + tr(M^2) - (2(n - 1) - tr M) E(d)) /
+        ' ((n - k - 1)(n - k + 1)) = 0.41325714, B the second differences' sums of squares (the sum
+        ' of M's squared entries in place of tr(M^2) gives 0.8774). The beta with that mean and
+        ' variance puts d = 1.2 at P(positive correlation) = 0.10416278.
+        GlobalSettings.PlotTop = -12
+        GlobalSettings.PlotRatio = 10 ^ GlobalSettings.PlotTop
+        Dim xs(2, 8) As Double
+        For row As Integer = 1 To 8
+            xs(1, row) = row
+            xs(2, row) = If(row Mod 2 = 1, row + 1, row - 1)
+        Next
+        Dim dw As Reporting2.DWType
+        dw.MaxN = 500
+        dw.DW = 1.2
+        DurbinWatsonBounds.ComputeProbabilities(8, 2, 0, Nothing, xs, dw)
+        Assert.Equal(2.04, dw.Ed, 10)
+        Assert.Equal(0.413257142857143, dw.VD, 10)
+        Assert.Equal(0.104162782531784, dw.PosProb, 8)
+    End Sub
+
     ''' <summary>
     ''' Y 2, 4, 5, 4, 5 typed against X 1 to 5, the report windows, and the slots a simple
     ''' regression reads: response column 2 on X column 1 with no frequency or weight column,
