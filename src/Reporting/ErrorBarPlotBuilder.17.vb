@@ -211,7 +211,7 @@ Partial Friend NotInheritable Class ErrorBarPlotBuilder
                         _boxPlotInput.XYData(_boxPlotInput.SPL.NumRows).Y = Sections2(g).P(h).AV(i).Val.Mean
                         ' Rows are numbered group-major. With 3 levels, group 1 level 2 becomes
                         ' Group 5.
-                        _boxPlotInput.XYData(_boxPlotInput.SPL.NumRows).Group = i + g * Sections2(g).P(h).NumGrp1
+                        _boxPlotInput.XYData(_boxPlotInput.SPL.NumRows).Group = i + g * _boxPlotInput.SPL.NumGrp1s
                         _boxPlotInput.XYData(_boxPlotInput.SPL.NumRows).Grp1 = i
                         ' Grp2 is 1-based while g is 0-based.
                         _boxPlotInput.XYData(_boxPlotInput.SPL.NumRows).Grp2 = g + 1
