@@ -47,7 +47,7 @@ Partial Class ErrorBarPlotBuilder
                         _boxPlotInput.XYData(_boxPlotInput.SPL.NumRows).Y = Sections2(J).Grp1Data(I).Data(K).Summary.Mean
                         ' This is a flat group index. For example, NumGrp2s 3, J 1 and K 2 give 2
                         ' + 1 * 3 = 5.
-                        _boxPlotInput.XYData(_boxPlotInput.SPL.NumRows).Group = K + J * Sections2(J).Grp1Data(I).NumGrp2s
+                        _boxPlotInput.XYData(_boxPlotInput.SPL.NumRows).Group = K + J * _boxPlotInput.SPL.NumGrp1s
                         _boxPlotInput.XYData(_boxPlotInput.SPL.NumRows).Grp1 = K
                         _boxPlotInput.XYData(_boxPlotInput.SPL.NumRows).Grp2 = J + 1
 
