@@ -91,7 +91,7 @@ Partial Friend NotInheritable Class RegressionReport5
 			Next
 			_lagResiduals(0) = _currentObservation.Curve.Residual
 
-			If _currentObservation.EndValue <> -1.7E+308 Then
+			If _currentObservation.EndValue <> -1.7E+308 And _currentObservation.Curve.Residual <> -1.7E+308 Then
 				'COMPUTE SUM ABS RESID AND PRESS ELEMENTS
 				If _model.DfBetasFlag = 1 Then
 					' The entry whose index is 0 is stored in column NAX1.
