@@ -85,4 +85,13 @@ Public Class MetaAnalysisTests
         Assert.Contains("0.3177300848401880.164577069202845-0.004835043478611080.6402952131589871.93058538701147", report)
     End Sub
 
+    <Fact>
+    Public Sub StandardizedMeansStudyTableEndsEachGroupWithItsPooledRow()
+        ' Studies 1 and 2 in group 1, study 3 in group 2: group 1's pooled g is (0.4900662 /
+        ' 0.1033301 + 0.1974026 / 0.0670143) / (1 / 0.1033301 + 1 / 0.0670143) = 0.3125378,
+        ' written in its summary row after study 2's row.
+        Dim report As String = RunMeans(542, {1, 1, 2})
+        Assert.Contains("0.258871050801339], 0.31253780090481", report)
+    End Sub
+
 End Class
