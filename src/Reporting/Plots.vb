@@ -245,7 +245,7 @@ Namespace Reporting
                     If overall.t2 <> -1.7E+308 AndAlso overall.t2 >= omitResults(omit).t2 AndAlso omitResults(omit).t2 >= 0 Then
                         omitResults(omit).T2Omit = overall.t2 - omitResults(omit).t2
                         fValue = omitResults(omit).T2Omit / (degrees + omitResults(omit).t2) * (degrees - numXs + 1.0#)
-                        omitResults(omit).T2OmitProb = 1.0# - DistributionFunctions.FDistributionCdf(fValue, 1.0#, degrees - numXs)
+                        omitResults(omit).T2OmitProb = 1.0# - DistributionFunctions.FDistributionCdf(fValue, 1.0#, degrees - numXs + 1.0#)
                     Else
                         omitResults(omit).T2Omit = -1.7E+308
                         omitResults(omit).T2OmitProb = -1.7E+308
