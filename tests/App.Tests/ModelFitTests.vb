@@ -142,6 +142,37 @@ Public Class ModelFitTests
     End Sub
 
     <Fact>
+    Public Sub CurveFitModelTextWritesEachCoefficientWithItsSign()
+        ' The data above with y negated: the slope is -1.99142857142857, so the model line under
+        ' the estimates joins its size to the intercept (single precision) with a minus.
+        ProcedureRun.TypeColumns({1, 2, 3, 4, 5, 6}, {-2.1, -3.9, -6.2, -7.8, -10.1, -12})
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(177)
+        panel.PanelObjects(1).V(0) = "2"
+        panel.PanelObjects(3).V(0) = "1"
+        panel.PanelObjects(2).V(0) = 5
+        panel.PanelObjects(45).V(0) = 1
+        panel.PanelObjects(20).V(0) = 1
+        panel.PanelObjects(46).V(0) = "0.01"
+        panel.PanelObjects(47).V(0) = "10"
+        panel.PanelObjects(48).V(0) = "0.1"
+        panel.PanelObjects(49).V(0) = "0"
+        panel.PanelObjects(50).V(0) = "100"
+        panel.PanelObjects(54).V(0) = "95"
+        panel.PanelObjects(66).V(0) = "50"
+        panel.PanelObjects(67).V(0) = ""
+        panel.PanelObjects(71).V(0) = ""
+        panel.PanelObjects(53).V(0) = 1
+
+        Dim procId As Integer = 394
+        Dim newProc As New FitReport
+        newProc.BuildReport(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("(-0.04666667 - 1.991429", report)
+    End Sub
+
+    <Fact>
     Public Sub DescriptivePanelOf186ReportsCountMeanAndStandardDeviation()
         ' 1 to 5: n 5, mean 3, median 3, standard deviation Sqrt(10 / 4) = 1.58113883.
         ProcedureRun.TypeColumns({1, 2, 3, 4, 5})
