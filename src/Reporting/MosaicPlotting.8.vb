@@ -289,8 +289,6 @@ Partial Module MosaicPlotting
                                     symbol.Radius = .SymRadius
                                     symbol.PcntSize = 100
 
-                                    symbol.BorderWidth = 0
-
                                     Select Case legend.GLabSymDisplayType
                                         Case 0
 
