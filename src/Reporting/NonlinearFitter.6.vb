@@ -70,6 +70,8 @@ Namespace Reporting
                             ' from them.
                             If Not (_responseVector(_observationIndex) = -1.7E+308) And Not (_observedValue = -1.7E+308) Then
                                 _stepGradient(_paramIndex) = (_observedValue - _previousValue) / _stepDelta
+                            Else
+                                _stepGradient(_paramIndex) = 0
                             End If
                             ' Restoring each parameter before the next one is perturbed keeps
                             ' every derivative taken from the same base point.
@@ -230,7 +232,7 @@ Namespace Reporting
                                     End If
                                     _boundRatio = _boundRatio * Math.Sign(_directionVector(_innerIndex)) * Math.Sign(_altVector(_innerIndex) - _startBeta(_innerIndex))
                                 End If
-                                If _stepLength >= _boundRatio Then
+                                If _directionVector(_innerIndex) <> 0 AndAlso _stepLength >= _boundRatio Then
                                     _stepLength = _boundRatio
                                 End If
                             Next
@@ -268,6 +270,9 @@ Namespace Reporting
 
                             ' Maximum number of iterations reached
                             If _iterationCount > _maxIterations Then
+                                For _innerIndex = 1 To _fitState.FPT.NumParms
+                                    _fitState.FPT.Beta(_innerIndex) = _startBeta(_innerIndex)
+                                Next
                                 _iterationCount = _iterationCount - 1
                                 If _verboseMode = 1 Then
                                     AutoReportModule.AddBottomInfo1Parts(_reportLabels(23), 0, _heState, 0)
