@@ -49,6 +49,8 @@ Partial Friend NotInheritable Class NonlinearFitter2
 	        UpdateResiduals()
 	        If Not (ObsValues(ObsLoopIndex) = -1.7E+308) And Not (ObsValue = -1.7E+308) Then
 	            Derivatives(FixedIndex) = (ObsValue - LastObsValue) / ParamStep
+	        Else
+	            Derivatives(FixedIndex) = 0.0
 	        End If
 	        ' Restore the parameter so the next derivative starts from the unperturbed point.
 	        Fit.FPT.Beta(FixedIndex) = SavedParam
@@ -171,7 +173,7 @@ Partial Friend NotInheritable Class NonlinearFitter2
 	                    End If
 	                    ScaledTerm = ScaledTerm * Math.Sign(SearchDirection(OuterIndex)) * Math.Sign(UpperValues(OuterIndex) - StartBeta(OuterIndex))
 	                End If
-	                If StepLength >= ScaledTerm Then StepLength = ScaledTerm
+	                If SearchDirection(OuterIndex) <> 0.0 AndAlso StepLength >= ScaledTerm Then StepLength = ScaledTerm
 	            Next
 
 	            StalledParamCount = 0
@@ -192,6 +194,9 @@ Partial Friend NotInheritable Class NonlinearFitter2
 	                Exit Sub
 	            End If
 	            If IterationCount > MaxIterations Then
+	                For OuterIndex = 1 To Fit.FPT.NumParms
+	                    Fit.FPT.Beta(OuterIndex) = StartBeta(OuterIndex)
+	                Next
 	                IterationCount -= 1
 	                Exit Sub
 	            End If
