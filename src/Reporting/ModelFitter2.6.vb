@@ -66,6 +66,8 @@ Namespace Reporting
 							' give no derivative.
 							If Not (ObsPredicted(CurObs) = -1.7E+308) And Not (ObsValue = -1.7E+308) Then
 								ParamSteps(DerivIndex) = (ObsValue - PrevPredicted) / [Step]
+							Else
+								ParamSteps(DerivIndex) = 0
 							End If
 							' Restore before the next parameter so each difference perturbs one
 							' parameter only.
@@ -203,7 +205,7 @@ Namespace Reporting
 								End If
 								' MinStep never exceeds 1 and becomes the smallest ratio, so the
 								' step stops at the nearest bound.
-								If MinStep >= TempRatio Then
+								If ParamDirections(ParamIndex) <> 0 AndAlso MinStep >= TempRatio Then
 									MinStep = TempRatio
 								End If
 							Next
@@ -234,6 +236,9 @@ Namespace Reporting
 								Return
 							End If
 							If IterationNumber > MaxIterations Then
+								For ParamIndex = 1 To Fit.FPT.NumParms
+									Fit.FPT.Beta(ParamIndex) = StartBeta(ParamIndex)
+								Next
 								IterationNumber -= 1
 								If VerboseLevel = 1 Then
 									AutoReportModule.AddBottomInfo1Parts(Captions(23), 0, HeStatus, 0)
