@@ -69,6 +69,8 @@ TryNewLambda:
                     ' Forward difference taken as the base value minus the perturbed value. It is
                     ' skipped when either value holds the -1.7E+308 missing sentinel.
                     _gradientVector(_paramCursor) = (_currentY - _responseVector(_obsCursor)) / _stepSize
+                Else
+                    _gradientVector(_paramCursor) = 0.0#
                 End If
                 ' The parameter is restored before the next one is perturbed, so every difference
                 ' is taken from the same base point.
@@ -227,7 +229,7 @@ TryNewLambda:
                             _candidateStep = _candidateStep * System.Math.Sign(_directionVector(_columnCursor)) * System.Math.Sign(_upperLimit(_columnCursor) - _deltaVector(_columnCursor))
                         End If
                         ' _bestStep ends as the smallest limit fraction, never more than 1.
-                        If _bestStep >= _candidateStep Then _bestStep = _candidateStep
+                        If _directionVector(_columnCursor) <> 0.0# AndAlso _bestStep >= _candidateStep Then _bestStep = _candidateStep
                     Next _columnCursor
                     If _bestStep < _initialStep Then
                         If _verboseFlag = 1 Then AutoReportModule.WriteRow3(StringTable.ReadString(954961) + CStr(CSng(_bestStep)) + StringTable.ReadString(955002), 0, _reportWriter, False, False, "", StringTable.ReadString(50523), 0)
@@ -258,6 +260,9 @@ TryNewLambda:
                     End If
 
                     If _reportCounter > _maxPasses Then
+                        For _columnCursor = 1 To _plotParams.NumParms
+                            _solutionVector(_columnCursor) = _deltaVector(_columnCursor)
+                        Next _columnCursor
                         _reportCounter = _reportCounter - 1
                         If _verboseFlag = 1 Then AutoReportModule.AddBottomInfo1Parts(_uiLabels(23), 0, _reportWriter, 0)
                         Exit Sub
