@@ -75,6 +75,8 @@ nextiterevols:
                     EvaluateObservation()
                     If (ObservedValues(ObsIndex) <> -1.7E+308) And (Math.Abs(CurrentValue) <> _maxValue) Then
                         StepScale(InnerIndex) = (CurrentValue - PreviousPoint) / _sumValue
+                    Else
+                        StepScale(InnerIndex) = 0.0
                     End If
 
                     ' Restore the value before perturbing the next parameter, so each derivative
@@ -221,7 +223,7 @@ beginalgomod:
                     Candidate = (UpperParams(ElementIndex) - PreviousParams(ElementIndex)) / Direction(ElementIndex)
                 End If
 
-                If BestCandidate >= Candidate Then
+                If Direction(ElementIndex) <> 0.0 AndAlso BestCandidate >= Candidate Then
                     BestCandidate = Candidate
                 End If
             Next
@@ -260,6 +262,9 @@ beginalgomod:
 
             Else
                 If IterationNo > MaxPasses Then
+                    For ElementIndex = 1 To ParamLimit
+                        ParamValues(ElementIndex) = PreviousParams(ElementIndex)
+                    Next
                     IterationNo = IterationNo - 1
 
                     If VerboseFlag = 1 Then
