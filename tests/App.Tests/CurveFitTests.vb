@@ -111,4 +111,57 @@ Public Class CurveFitTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub StandardLinearFormFitsNineTickedTerms()
+        ' The single-model fit (45 at 1, the standard linear form) with the eight plain terms and
+        ' the first specialty term ticked (15 to 22 and 110): nine terms besides the intercept, so
+        ' its model lists B1 to B9. Y is 3 + 2x with a small scatter, on X 1 to 12.
+        Dim xs(11), ys(11) As Double
+        For row As Integer = 0 To 11
+            xs(row) = row + 1
+            ys(row) = 3 + 2 * xs(row) + {0.1, -0.2, 0.15, 0.05, -0.1, 0.2}(row Mod 6) * (1 + row \ 6)
+        Next
+        ProcedureRun.TypeColumns(xs, ys)
+        Values.NumberFormat = Globalization.CultureInfo.CurrentCulture.NumberFormat
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(183)
+        For Each textSlot As Integer In {51, 66, 67, 71}
+            panel.PanelObjects(textSlot).V(0) = ""
+        Next
+        panel.PanelObjects(1).V(0) = "2"
+        panel.PanelObjects(2).V(0) = 5
+        panel.PanelObjects(3).V(0) = "1"
+        panel.PanelObjects(45).V(0) = 1
+        panel.PanelObjects(46).V(0) = "0.01"
+        panel.PanelObjects(47).V(0) = "10"
+        panel.PanelObjects(48).V(0) = "0.1"
+        panel.PanelObjects(49).V(0) = "0"
+        panel.PanelObjects(50).V(0) = "100"
+        panel.PanelObjects(54).V(0) = "95"
+        For Each checkBox As Integer In {15, 16, 17, 18, 19, 20, 21, 22, 110, 53, 55}
+            panel.PanelObjects(checkBox).V(0) = 1
+        Next
+
+        ' A run that stops on an error says so in a message box, which is answered here.
+        Dim errorShown As Boolean = False
+        Dim answer As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler answer.Tick,
+            Sub()
+                Dim box As System.Windows.Forms.Form = System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
+                If box Is Nothing Then Return
+                errorShown = True
+                box.Controls.OfType(Of System.Windows.Forms.Button)().First().PerformClick()
+            End Sub
+        answer.Start()
+        Try
+            Dim newProc As New FitReportWriter2
+            newProc.BuildFitPlots(356, panel.PanelObjects, panel)
+        Finally
+            answer.Dispose()
+            GlobalSettings.IsProbabilityCalculated = False
+        End Try
+
+        Assert.False(errorShown)
+        Assert.Contains("+ B8 *  + B9 *", GlobalSettings.LastOutputForm.TextControl1.Text)
+    End Sub
+
 End Class
