@@ -239,7 +239,7 @@ Namespace Reporting
                 Case 127 : BuildReport(2, 14, analysis, boot, header) : Dim title As String = StringTable.ReadString(1307028) : WriteHypothesisReport(title, 83, 2, analysis, header)
                 Case 128 : BuildReport(2, 14, analysis, boot, header) : Dim title As String = StringTable.ReadString(1307063) : WriteHypothesisReport(title, 84, 2, analysis, header)
                 Case 129 : BuildReport(2, 14, analysis, boot, header) : Dim title As String = StringTable.ReadString(1307372) : WriteHypothesisReport(title, 93, 2, analysis, header) : WriteCountReport(analysis, header)
-                Case 130 : BuildReport(2, 8, analysis, boot, header) : Dim title As String = StringTable.ReadString(1307407) : WriteHypothesisReport(title, 94, 2, analysis, header) : WriteCountReport(analysis, header)
+                Case 130 : BuildReport(2, 14, analysis, boot, header) : Dim title As String = StringTable.ReadString(1307407) : WriteHypothesisReport(title, 94, 2, analysis, header) : WriteCountReport(analysis, header)
 
                 Case 131 : BuildReport(0, 11, analysis, boot, header) : Dim title As String = StringTable.ReadString(1307028) : WriteHypothesisReport(title, 33, 0, analysis, header)
                 Case 132 : BuildReport(0, 11, analysis, boot, header) : Dim title As String = StringTable.ReadString(1307063) : WriteHypothesisReport(title, 51, 0, analysis, header)
