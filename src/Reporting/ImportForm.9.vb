@@ -145,6 +145,7 @@ Partial Friend NotInheritable Class ImportForm
 					ImportRange.Page = (ImportRange.Revision + 1) * ImportRange.Kind
 					ImportRange.Channel = ImportRange.Revision * ImportRange.Priority
 					StatTransferNative.OpenRecordFile(ImportRange)
+					Try
 					_columnCount = ImportRange.Revision
 					ReDim _columnInfos(_columnCount)
 					ReDim _cellValues(50, _columnCount)
@@ -153,7 +154,9 @@ Partial Friend NotInheritable Class ImportForm
 						_columnInfos(g).Name2 = varInfo.Name
 						_columnInfos(g).Style = CType(varInfo.DataType + 10, Values.ProcessingOption)
 					Next
-					StatTransferNative.SaveAndCloseRecord(ImportRange, 2)
+					Finally
+						StatTransferNative.SaveAndCloseRecord(ImportRange, 2)
+					End Try
 					ImportRange.Margin = 1
 					ImportRange.Shift = 1
 					LoadValues(True)
