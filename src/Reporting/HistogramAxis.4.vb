@@ -202,8 +202,8 @@ Partial Module HistogramAxis
 
                      ' The first bin starts at the baseline yall, the last bin ends at the
                      ' baseline, and each middle bin first steps vertically from the previous
-                     ' bar's height in prevY. With a single bin, only Case 1 runs, so no closing
-                     ' baseline point is added.
+                     ' bar's height in prevY. With a single bin, only Case 1 runs, so it adds the
+                     ' closing baseline point itself.
                      Select Case p
 
                         Case 1
@@ -211,6 +211,7 @@ Partial Module HistogramAxis
                            Call BorderRenderer.AddPolylinePoint(w, xUpper, yp, arr)
 
                            Call BorderRenderer.AddPolylinePoint(w, xLower, ybt, arr)
+                           If parms.NumBins = 1 Then Call BorderRenderer.AddPolylinePoint(w, xLower, yall, arr)
                         Case parms.NumBins
                            Call BorderRenderer.AddPolylinePoint(w, xUpper, yp, arr)
                            Call BorderRenderer.AddPolylinePoint(w, xLower, ybt, arr)
