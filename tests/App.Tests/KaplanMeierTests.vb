@@ -66,6 +66,34 @@ Public Class KaplanMeierTests
     End Sub
 
     <Fact>
+    Public Sub HazardTableLeavesBlankTheGroupWithNoFailureRowAtTheTime()
+        ' Group 1 (column 3, slot 7) fails at 1 to 5, group 2 at 1 and 2; the cumulative hazard
+        ' at time 4 (slot 11) is listed for each group (check box 61). Time 4 is past group 2's
+        ' last observation, so its estimate, standard error and limits are blank.
+        ProcedureRun.TypeColumns({1, 2, 3, 4, 5, 1, 2}, {1, 1, 1, 1, 1, 1, 1}, {1, 1, 1, 1, 1, 2, 2})
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(221)
+        panel.PanelObjects(1).V(0) = "1"
+        panel.PanelObjects(2).V(0) = ""
+        panel.PanelObjects(3).V(0) = "2"
+        panel.PanelObjects(4).V(0) = "1"
+        panel.PanelObjects(5).V(0) = "0"
+        panel.PanelObjects(7).V(0) = "3"
+        panel.PanelObjects(8).V(0) = ""
+        panel.PanelObjects(84).V(0) = "0.05"
+        panel.PanelObjects(11).V(0) = "4"
+        panel.PanelObjects(61).V(0) = 1
+        Dim report As String = ProcedureRun.ListedReport(Sub()
+                                                             Dim procId As Integer = 150
+                                                             Dim newProc As New ClusterReportWriter
+                                                             newProc.LoadAnalysis(procId, panel.PanelObjects, panel)
+                                                         End Sub)
+        ' Side by side: group, time, cumulative hazard 1/5 + 1/4 + 1/3 + 1/2 = 1.2833333 for group 1;
+        ' group 2's row does not repeat group 1's estimate.
+        Assert.Contains("141.2833333", report)
+        Assert.DoesNotContain("241.2833333", report)
+    End Sub
+
+    <Fact>
     Public Sub NonDetectsEstimateTheDistributionOnFlippedTimes()
         ' The same times and codes read as non-detects (procedure 262, PanelReportBuilder): the
         ' times are flipped below a constant, so the largest value is the first failure. Flipped,
