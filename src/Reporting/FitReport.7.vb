@@ -338,6 +338,9 @@ NextNLINControl:
                             ' The cap is checked only after a downhill step is found, so retries
                             ' with a growing Lambda are not counted.
                             If fit.Iteration > fit.MaxIters Then
+                                For parmNo = 1 To fit.FPT.NumParms
+                                    fit.FPT.Beta(parmNo) = fit.FBeta(parmNo)
+                                Next
                                 fit.Iteration = fit.Iteration - 1
                                 If fit.ShowIters = 1 Then
                                     AppendIterationLine(fit)
