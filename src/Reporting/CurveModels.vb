@@ -559,6 +559,8 @@ Partial Module CurveModels
                                 ' is d(prediction)/d(Beta). StdErr only serves as scratch space
                                 ' for the current observation's Jacobian row here.
                                 group.StdErr(param) = (group.D(obs).ResidTran - residual) / stepSize
+                            Else
+                                group.StdErr(param) = 0
                             End If
                             group.Beta(param) = savedBeta
                         End If
@@ -719,6 +721,9 @@ StartNM:
                     Exit Do
                 End If
                 If group.iter > fit.MaxIters Then
+                    For param = 1 To group.NumParms
+                        group.Beta(param) = group.FBeta(param)
+                    Next param
                     group.iter = group.iter - 1
                     Exit Do
                 End If
