@@ -115,6 +115,8 @@ L0:
                             ' scratch space here. Fixed parameters never get one and keep the zero
                             ' from the ReDim.
                             FG.StdErr(j) = (FG.D(i).ResidTran - Dif) / del
+                        Else
+                            FG.StdErr(j) = 0
                         End If
                         FG.Beta(j) = beta
                     Next j
@@ -284,6 +286,9 @@ L0:
                         ' iter must not pass MaxIters before that call.
                         If FG.iter <= FC.MaxIters Then
                         Else
+                            For j = 1 To FG.NumParms
+                                FG.Beta(j) = FG.FBeta(j)
+                            Next j
                             FG.iter = FG.iter - 1
                             FG.FMessage = StringTable.ReadString(838192)
                             Exit Do 'Break Do-While
