@@ -15,29 +15,9 @@ Public Class CurveFitTests
         ' best; the best of the family, a two-term model, reaches 0.87478653, so the straight line
         ' lies 0.6 - 0.87478653 = -0.27478653 below it.
         ProcedureRun.TypeColumns({1, 2, 3, 4, 5}, {2, 4, 5, 4, 5})
-        Values.NumberFormat = Globalization.CultureInfo.CurrentCulture.NumberFormat
-
-        ' The slots its panel (ReportPageModule, case 356) fills and its entry reads: response
-        ' column 2 untransformed (slot 1, transform list 2 at its sixth entry, the identity),
-        ' predictor column 1 (3), the whole family (45 at 0) with its default model boxes, the
-        ' Marquardt settings (starting lambda 0.01, raised 10-fold and lowered 10-fold, no Nash
-        ' step, 100 iterations) and 95% limits, the estimation, R-squared and ranking sections.
-        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(183)
-        For Each textSlot As Integer In {51, 66, 67, 71}
-            panel.PanelObjects(textSlot).V(0) = ""
-        Next
-        panel.PanelObjects(1).V(0) = "2"
-        panel.PanelObjects(2).V(0) = 5
-        panel.PanelObjects(3).V(0) = "1"
-        panel.PanelObjects(46).V(0) = "0.01"
-        panel.PanelObjects(47).V(0) = "10"
-        panel.PanelObjects(48).V(0) = "0.1"
-        panel.PanelObjects(49).V(0) = "0"
-        panel.PanelObjects(50).V(0) = "100"
-        panel.PanelObjects(54).V(0) = "95"
-        For Each checkBox As Integer In {11, 20, 31, 42, 53, 55, 167}
-            panel.PanelObjects(checkBox).V(0) = 1
-        Next
+        ' The whole family (45 at 0) with its default model boxes, the estimation, R-squared and
+        ' ranking sections.
+        Dim panel As ZENDEZO.PanelFrm = FitPanel({11, 20, 31, 42, 53, 55, 167})
 
         Dim procId As Integer = 356
         Dim newProc As New FitReportWriter2
@@ -122,24 +102,8 @@ Public Class CurveFitTests
             ys(row) = 3 + 2 * xs(row) + {0.1, -0.2, 0.15, 0.05, -0.1, 0.2}(row Mod 6) * (1 + row \ 6)
         Next
         ProcedureRun.TypeColumns(xs, ys)
-        Values.NumberFormat = Globalization.CultureInfo.CurrentCulture.NumberFormat
-        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(183)
-        For Each textSlot As Integer In {51, 66, 67, 71}
-            panel.PanelObjects(textSlot).V(0) = ""
-        Next
-        panel.PanelObjects(1).V(0) = "2"
-        panel.PanelObjects(2).V(0) = 5
-        panel.PanelObjects(3).V(0) = "1"
+        Dim panel As ZENDEZO.PanelFrm = FitPanel({15, 16, 17, 18, 19, 20, 21, 22, 110, 53, 55})
         panel.PanelObjects(45).V(0) = 1
-        panel.PanelObjects(46).V(0) = "0.01"
-        panel.PanelObjects(47).V(0) = "10"
-        panel.PanelObjects(48).V(0) = "0.1"
-        panel.PanelObjects(49).V(0) = "0"
-        panel.PanelObjects(50).V(0) = "100"
-        panel.PanelObjects(54).V(0) = "95"
-        For Each checkBox As Integer In {15, 16, 17, 18, 19, 20, 21, 22, 110, 53, 55}
-            panel.PanelObjects(checkBox).V(0) = 1
-        Next
 
         ' A run that stops on an error says so in a message box, which is answered here.
         Dim errorShown As Boolean = False
@@ -163,5 +127,33 @@ Public Class CurveFitTests
         Assert.False(errorShown)
         Assert.Contains("+ B8 *  + B9 *", GlobalSettings.LastOutputForm.TextControl1.Text)
     End Sub
+
+    ''' <summary>
+    ''' The slots procedure 356's panel (ReportPageModule, case 356) fills and its entry reads:
+    ''' response column 2 untransformed (slot 1, transform list 2 at its sixth entry, the
+    ''' identity), predictor column 1 (3), the Marquardt settings (starting lambda 0.01, raised
+    ''' 10-fold and lowered 10-fold, no Nash step, 100 iterations) and 95% limits, and the given
+    ''' check boxes ticked.
+    ''' </summary>
+    Private Shared Function FitPanel(ByVal checkBoxes() As Integer) As ZENDEZO.PanelFrm
+        Values.NumberFormat = Globalization.CultureInfo.CurrentCulture.NumberFormat
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(183)
+        For Each textSlot As Integer In {51, 66, 67, 71}
+            panel.PanelObjects(textSlot).V(0) = ""
+        Next
+        panel.PanelObjects(1).V(0) = "2"
+        panel.PanelObjects(2).V(0) = 5
+        panel.PanelObjects(3).V(0) = "1"
+        panel.PanelObjects(46).V(0) = "0.01"
+        panel.PanelObjects(47).V(0) = "10"
+        panel.PanelObjects(48).V(0) = "0.1"
+        panel.PanelObjects(49).V(0) = "0"
+        panel.PanelObjects(50).V(0) = "100"
+        panel.PanelObjects(54).V(0) = "95"
+        For Each checkBox As Integer In checkBoxes
+            panel.PanelObjects(checkBox).V(0) = 1
+        Next
+        Return panel
+    End Function
 
 End Class

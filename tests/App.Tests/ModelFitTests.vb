@@ -102,12 +102,32 @@ Public Class ModelFitTests
         ' -0.212381, 0.096190, 0.004762 give SSE 0.1070476 on 4 df, MSE 0.0267619, and the slope's
         ' error Sqrt(0.0267619 / 17.5) = 0.0391056: t = 50.92432. The model's sum of squares is
         ' 1.9914286^2 * 17.5 = 69.4012857.
-        ProcedureRun.TypeColumns({1, 2, 3, 4, 5, 6}, {2.1, 3.9, 6.2, 7.8, 10.1, 12})
+        ' Cells stand side by side: the estimate, its error, limits, t and probability; the
+        ' analysis of variance rows: df, sum of squares, mean square.
+        Dim report As String = RunLineFit({2.1, 3.9, 6.2, 7.8, 10.1, 12})
+        Assert.Contains("0.0466666666666660.152294618399701", report)
+        Assert.Contains("1.991428571428570.039105647938226", report)
+        Assert.Contains("50.9243210743969", report)
+        Assert.Contains("169.401285714285769.4012857142857]", report)
+        Assert.Contains("40.1070476190476190.0267619047619047]", report)
+    End Sub
 
-        ' The slots its entry reads: y (1) and x (3), the search's lambda and its steps (46 to
-        ' 48), Nash's phi (49), the iteration limit (50), 95% limits (54), the percentiles (66), the
-        ' empty prediction-interval (67) and scale (71) texts, the estimates (53) and the analysis
-        ' of variance (61).
+    <Fact>
+    Public Sub CurveFitModelTextWritesEachCoefficientWithItsSign()
+        ' The data above with y negated: the slope is -1.99142857142857, so the model line under
+        ' the estimates joins its size to the intercept (single precision) with a minus.
+        Dim report As String = RunLineFit({-2.1, -3.9, -6.2, -7.8, -10.1, -12})
+        Assert.Contains("(-0.04666667 - 1.991429", report)
+    End Sub
+
+    ''' <summary>
+    ''' Types x = 1..6 and the given y and runs procedure 394 with the slots its entry reads: y (1)
+    ''' and x (3), the search's lambda and its steps (46 to 48), Nash's phi (49), the iteration
+    ''' limit (50), 95% limits (54), the percentiles (66), the empty prediction-interval (67) and
+    ''' scale (71) texts, the estimates (53) and the analysis of variance (61); returns the report.
+    ''' </summary>
+    Private Shared Function RunLineFit(ByVal y() As Double) As String
+        ProcedureRun.TypeColumns({1, 2, 3, 4, 5, 6}, y)
         Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(177)
         panel.PanelObjects(1).V(0) = "2"
         panel.PanelObjects(3).V(0) = "1"
@@ -130,47 +150,8 @@ Public Class ModelFitTests
         Dim newProc As New FitReport
         newProc.BuildReport(procId, panel.PanelObjects, panel)
         GlobalSettings.IsProbabilityCalculated = False
-
-        ' Cells stand side by side: the estimate, its error, limits, t and probability; the
-        ' analysis of variance rows: df, sum of squares, mean square.
-        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
-        Assert.Contains("0.0466666666666660.152294618399701", report)
-        Assert.Contains("1.991428571428570.039105647938226", report)
-        Assert.Contains("50.9243210743969", report)
-        Assert.Contains("169.401285714285769.4012857142857]", report)
-        Assert.Contains("40.1070476190476190.0267619047619047]", report)
-    End Sub
-
-    <Fact>
-    Public Sub CurveFitModelTextWritesEachCoefficientWithItsSign()
-        ' The data above with y negated: the slope is -1.99142857142857, so the model line under
-        ' the estimates joins its size to the intercept (single precision) with a minus.
-        ProcedureRun.TypeColumns({1, 2, 3, 4, 5, 6}, {-2.1, -3.9, -6.2, -7.8, -10.1, -12})
-        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(177)
-        panel.PanelObjects(1).V(0) = "2"
-        panel.PanelObjects(3).V(0) = "1"
-        panel.PanelObjects(2).V(0) = 5
-        panel.PanelObjects(45).V(0) = 1
-        panel.PanelObjects(20).V(0) = 1
-        panel.PanelObjects(46).V(0) = "0.01"
-        panel.PanelObjects(47).V(0) = "10"
-        panel.PanelObjects(48).V(0) = "0.1"
-        panel.PanelObjects(49).V(0) = "0"
-        panel.PanelObjects(50).V(0) = "100"
-        panel.PanelObjects(54).V(0) = "95"
-        panel.PanelObjects(66).V(0) = "50"
-        panel.PanelObjects(67).V(0) = ""
-        panel.PanelObjects(71).V(0) = ""
-        panel.PanelObjects(53).V(0) = 1
-
-        Dim procId As Integer = 394
-        Dim newProc As New FitReport
-        newProc.BuildReport(procId, panel.PanelObjects, panel)
-        GlobalSettings.IsProbabilityCalculated = False
-
-        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
-        Assert.Contains("(-0.04666667 - 1.991429", report)
-    End Sub
+        Return GlobalSettings.LastOutputForm.TextControl1.Text
+    End Function
 
     <Fact>
     Public Sub DescriptivePanelOf186ReportsCountMeanAndStandardDeviation()
