@@ -106,23 +106,11 @@ Public Class CurveFitTests
         panel.PanelObjects(45).V(0) = 1
 
         ' A run that stops on an error says so in a message box, which is answered here.
-        Dim errorShown As Boolean = False
-        Dim answer As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler answer.Tick,
-            Sub()
-                Dim box As System.Windows.Forms.Form = System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
-                If box Is Nothing Then Return
-                errorShown = True
-                box.Controls.OfType(Of System.Windows.Forms.Button)().First().PerformClick()
-            End Sub
-        answer.Start()
-        Try
-            Dim newProc As New FitReportWriter2
-            newProc.BuildFitPlots(356, panel.PanelObjects, panel)
-        Finally
-            answer.Dispose()
-            GlobalSettings.IsProbabilityCalculated = False
-        End Try
+        Dim errorShown As Boolean = ProcedureRun.AnswerFirstButton(Sub()
+                                                                        Dim newProc As New FitReportWriter2
+                                                                        newProc.BuildFitPlots(356, panel.PanelObjects, panel)
+                                                                    End Sub)
+        GlobalSettings.IsProbabilityCalculated = False
 
         Assert.False(errorShown)
         Assert.Contains("+ B8 *  + B9 *", GlobalSettings.LastOutputForm.TextControl1.Text)

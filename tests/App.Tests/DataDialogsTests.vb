@@ -149,7 +149,7 @@ Public Class DataDialogsTests
                 dialog.SaveButton.PerformClick()
                 added = dialog.ItemList.Items.Cast(Of String)().ToArray()
                 dialog.ItemList.SelectedIndex = 0
-                AnswerFirstButton(Sub() dialog.CancelButton.PerformClick())
+                ProcedureRun.AnswerFirstButton(Sub() dialog.CancelButton.PerformClick())
                 removed = dialog.ItemList.Items.Cast(Of String)().ToArray()
                 dialog.SecondButton.PerformClick()
             End Sub)
@@ -191,24 +191,6 @@ Public Class DataDialogsTests
         grd.PreviewSpread.EditingControl.Text = text
         grd.PreviewSpread.StopCellEditing()
         ProcedureRun.RaiseControlEvent(grd.PreviewSpread, "OnGotFocus", EventArgs.Empty)
-    End Sub
-
-    ''' <summary>Runs act, answering the message box it raises with the box's first button (Yes).</summary>
-    Private Shared Sub AnswerFirstButton(ByVal act As Action)
-        Dim answer As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler answer.Tick,
-            Sub()
-                Dim box As System.Windows.Forms.Form = System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
-                If box Is Nothing Then Return
-                answer.Stop()
-                box.Controls.OfType(Of System.Windows.Forms.Button)().First().PerformClick()
-            End Sub
-        answer.Start()
-        Try
-            act()
-        Finally
-            answer.Dispose()
-        End Try
     End Sub
 
 End Class

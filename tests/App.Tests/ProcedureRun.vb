@@ -218,6 +218,30 @@ Friend Module ProcedureRun
     End Function
 
     ''' <summary>
+    ''' Runs act, answering the message box it raises with the box's first button (Yes, or OK on an
+    ''' error message); gives whether a box came up.
+    ''' </summary>
+    Friend Function AnswerFirstButton(ByVal act As Action) As Boolean
+        Dim answered As Boolean = False
+        Dim answer As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler answer.Tick,
+            Sub()
+                Dim box As System.Windows.Forms.Form = System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
+                If box Is Nothing Then Return
+                answer.Stop()
+                answered = True
+                box.Controls.OfType(Of System.Windows.Forms.Button)().First().PerformClick()
+            End Sub
+        answer.Start()
+        Try
+            act()
+        Finally
+            answer.Dispose()
+        End Try
+        Return answered
+    End Function
+
+    ''' <summary>
     ''' The report that run writes. Rows are listed only up to the options window's row limit,
     ''' which the start leaves 0 (its default is kept in the blank string store), so the limit
     ''' is set here as a user sets it in that window.
