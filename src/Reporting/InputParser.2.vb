@@ -119,6 +119,7 @@ Dim fileName As String
 Dim content As String
 Dim startPos As Integer
 Dim endPos As Integer
+Dim readFiles As New System.Collections.Generic.Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
 While InStr(UCase(expression), StringTable.ReadString(1421634))
 If Not IsBalancedExpression(expression, False) Then message = StringTable.ReadString(1421589) : Exit Sub
 startPos = InStr(UCase(expression), StringTable.ReadString(1421634))
@@ -134,10 +135,22 @@ fileName = Left(fileName, Len(fileName) - 1)
 content = StoragePaths.ReadFileWithoutLineBreaks(fileName, message)
 ' A message that is already non-empty on entry also stops here after the first read.
 If message <> "" Then Exit Sub
+readFiles(fileName) = content
+If IncludesFile(fileName, fileName, readFiles, New System.Collections.Generic.List(Of String)) Then message = StringTable.ReadString(1421645) : Exit Sub
 ' Inserted contents are searched again, so markers inside files are expanded too.
 expression = ListSamples.ReplaceAll(expression, block, content)
 End While
 End Sub
+Private Function IncludesFile(ByVal current As String, ByVal target As String, ByVal contents As System.Collections.Generic.Dictionary(Of String, String), ByVal visited As System.Collections.Generic.List(Of String)) As Boolean
+visited.Add(UCase(current))
+For Each name As String In contents.Keys
+If InStr(UCase(contents(current)), StringTable.ReadString(1421634) & UCase(name) & UCase(StringTable.ReadString(37224))) Then
+If String.Compare(name, target, True) = 0 Then Return True
+If Not visited.Contains(UCase(name)) AndAlso IncludesFile(name, target, contents, visited) Then Return True
+End If
+Next
+Return False
+End Function
 Public Sub EnsureInitialized()
 ' RowCount of zero serves as the not-yet-built flag.
 If GlobalSettings.RowCount = 0 Then
