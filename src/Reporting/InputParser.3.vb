@@ -180,7 +180,7 @@ Namespace Reporting
                 If iVersion <> 1 And S <> 0 Then ' integer divide
                     If T = 0 Then
                         dA = 0
-                    ElseIf Math.Log(Math.Abs(T)) - Math.Log(Math.Abs(S)) <= 705 Then
+                    ElseIf Math.Log(Math.Abs(T)) - Math.Log(Math.Abs(S)) <= 705 AndAlso CLng(S) <> 0 Then
                         ' CLng rounds half to even before the integer division. For example, T =
                         ' 7.5 and S = 2 become 8 \ 2 = 4.
                         dA = CLng(T) \ CLng(S)
