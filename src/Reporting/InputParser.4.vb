@@ -168,9 +168,11 @@ COLOOP:
     Sub RefreshEntries(ByVal StripOutVars As Boolean)
         ' StripOutVars forces a reparse even while data is loading.
         If Not AppHost.ActiveDataFactory.GetActiveForm()._dataLoadingFlag Or StripOutVars Then
-            Dim FmIdx As Integer
+            Dim FmIdx, PrevCount As Integer
             With AppHost.ActiveDataFactory.GetActiveForm()
-                For FmIdx = 1 To ._columnSelection.RowCount
+                FmIdx = 1
+                Do While FmIdx <= ._columnSelection.RowCount
+                    PrevCount = ._columnSelection.RowCount
                     ' Each entry is parsed again from the current cell text. An entry is treated
                     ' as regular when it is already Left, and its visibility carries over as
                     ' updatevalue.
@@ -179,7 +181,9 @@ COLOOP:
                             ._columnSelection.LockedEntryFound = True
                         End If
                     End If
-                Next
+                    ' A removed entry shifts the next one into this slot, so the index stays.
+                    If ._columnSelection.RowCount = PrevCount Then FmIdx = FmIdx + 1
+                Loop
                 ._columnSelection.IsSelected = True
                 ._columnSelection.RefreshPending = True
                 ' All entries are now reparsed, so the parse request is cleared and a redraw is
