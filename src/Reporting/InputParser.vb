@@ -373,6 +373,7 @@ L3:
 				index = ResolveSymbolIndex(token, variableCount)
 				If index = 0 Then
 					message = GlobalSettings.UpdateMessages(557)
+					tokenCount = 0
 					Return
 				End If
 
