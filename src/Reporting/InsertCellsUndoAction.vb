@@ -392,6 +392,7 @@ Friend NotInheritable Class InsertCellsUndoAction
                 SheetFileHelpers.PasteTextToRange(AppHost.ActiveDataFactory.GetActiveForm().Sheet, Me._dataRange, Me._dataText, True)
             End If
         Else
+            AppHost.ActiveDataFactory.GetActiveForm()._autoRecalcFlag = False
             Return False
         End If
 
@@ -407,6 +408,7 @@ Friend NotInheritable Class InsertCellsUndoAction
                     SheetFileHelpers.PasteTextToRange(AppHost.ActiveDataFactory.GetActiveForm().PreviewSheet, Me._headerRange, Me._headerText, True)
                 End If
             Else
+                AppHost.ActiveDataFactory.GetActiveForm()._autoRecalcFlag = False
                 Return False
             End If
         End If
@@ -417,6 +419,7 @@ Friend NotInheritable Class InsertCellsUndoAction
                     SheetFileHelpers.PasteTextToRange(AppHost.ActiveDataFactory.GetActiveForm().PreviewSheet, Me._noteRange, Me._noteText, True)
                 End If
             Else
+                AppHost.ActiveDataFactory.GetActiveForm()._autoRecalcFlag = False
                 Return False
             End If
         End If
