@@ -522,11 +522,12 @@ LineDone:
         Scores.DY = 0
         If Scores.OddsRatio > 0 Then
             ' The restricted p2 solves UU2 * (OR - 1) * x^2 + (UU1 * OR + UU2 - ColTotal * (OR -
-            ' 1)) * x - ColTotal = 0, and the second root is taken.
+            ' 1)) * x - ColTotal = 0, and the second root is taken, or the only root when OR = 1.
             Denom = UU2 * (Scores.OddsRatio - 1)
             Num = UU1 * Scores.OddsRatio + UU2 - ColTotal * (Scores.OddsRatio - 1)
             TempVar = -ColTotal
             Call SolveQuadratic(Denom, Num, TempVar, SP1Hat, SP2Hat)
+            If Denom = 0 Then SP2Hat = SP1Hat
             If SP2Hat = -1.7E+308 Then
                 P1Est = -1.7E+308   'Missing value code
             Else
@@ -915,7 +916,7 @@ LineDone:
                     Temp = 1 / (Prior * Prior * Var1)
                     SE = Math.Sqrt(Math.Abs(Temp))
                     Denom = (V01 - RowTwo * PCenter) / Q2
-                    TS = Denom / Math.Sqrt(SE)
+                    TS = Denom / (Prior * SE)
                 Else
                     TS = -1.7E+308
                 End If
