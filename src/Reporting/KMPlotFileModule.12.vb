@@ -151,6 +151,7 @@ Partial Module KMPlotFileModule
          Temp.DataHeight = DataHeight
          Temp.DataWidth = DataWidth
          Temp.Orientation = Orientation
+         Temp.SampleCount = SampleCount
          Temp.ShowBackgroundFill = ShowBackgroundFill
          Temp.ShowInteriorFill = ShowInteriorFill
          Temp.ShowBackgroundFrame = ShowBackgroundFrame
