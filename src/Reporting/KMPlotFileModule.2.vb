@@ -1000,6 +1000,14 @@ Partial Module KMPlotFileModule
                 AddDataPoint(1.0, 0.03, e.LineData(p).Groups(1))
                 ReDim Preserve e.LineData(p).Groups(1).XYData(e.LineData(p).Groups(1).NumDataPoints)
 
+                If e.MaxDataIndex > 1 Then
+
+                    e.LineData(2).NumGroups = ExGroup
+                    ReDim e.LineData(2).Groups(e.LineData(2).NumGroups)
+                    ReDim e.LineData(2).Groups(1).XYData(0)
+
+                End If
+
         End Select
 
         ' Counts the distinct failure times seen so far in the current curve.
@@ -1198,9 +1206,9 @@ Partial Module KMPlotFileModule
             Ymul = (objyvmax - objyvmin) / (Nextyvalmax - Nextyvalmin)
 
 
-            ' Only the two factors are tested. When both are exactly 1, the points are left as
-            ' they are, offsets included.
-            If Xmul <> 1 Or Ymul <> 1 Then
+            ' When both factors are exactly 1 and both data ranges already start at the target
+            ' minimums, the points are left as they are.
+            If Xmul <> 1 Or Ymul <> 1 Or xvalmin <> objxvmin Or Nextyvalmin <> objyvmin Then
 
                 For p = 1 To e.MaxDataIndex
                     For group = 1 To e.LineData(p).NumGroups
