@@ -42,7 +42,7 @@ Namespace Reporting
 
             ' Main Y Axis Title
             Titles.Title1(1).InitNormalText11(0, "")
-            Titles.Title2(1).ApplyLayoutPreset(15)
+            Titles.Title1(1).ApplyLayoutPreset(15)
             Titles.Title2(1).InitNormalText11(0, "")
             Titles.Title2(1).ApplyLayoutPreset(15)
 
@@ -96,7 +96,7 @@ Namespace Reporting
             ' MAIN Y AXIS TITLE.
             Titles.Title1(1).InitNormalText11(0, "")
 
-            Titles.Title2(1).ApplyLayoutPreset(15)
+            Titles.Title1(1).ApplyLayoutPreset(15)
             Titles.Title2(1).InitNormalText11(0, "")
             Titles.Title2(1).ApplyLayoutPreset(15)
 
