@@ -286,17 +286,19 @@ Friend Module LeastSquaresMeans
             ' Rows are indexed by level index here. That holds for a main effect because row k was
             ' added with level k. The reference row is filled once and reused for every
             ' comparison.
-            FillRowValues(Term.RefIndexes(1), Second, Means, MR)
+            Dim RefRow As Integer = Term.RefIndexes(1)
+            If RefRow < 1 Or RefRow > Term.NumLevels Then RefRow = Term.NumLevels
+            FillRowValues(RefRow, Second, Means, MR)
             For k As Integer = 1 To Term.NumLevels
-                If First.Rows(k).LevelIndexes(1) <> Term.RefIndexes(1) Then
+                If First.Rows(k).LevelIndexes(1) <> RefRow Then
                     FillRowValues(k, First, Means, MR)
                     r += 1
                     With Term.Controls(r)
                         .CoefficientSet.Xd = CType(First.Rows(k).CoefficientSet.Xd.Clone(), Double())
                         For k1 As Integer = 1 To First.Rows(k).CoefficientSet.Xd.GetUpperBound(0)
-                            .CoefficientSet.Xd(k1) = First.Rows(k).CoefficientSet.Xd(k1) - Second.Rows(Term.RefIndexes(1)).CoefficientSet.Xd(k1)
+                            .CoefficientSet.Xd(k1) = First.Rows(k).CoefficientSet.Xd(k1) - Second.Rows(RefRow).CoefficientSet.Xd(k1)
                         Next k1
-                        .Difference.Label = First.Rows(k).LsMean.Label & StringTable.ReadString(1753) & Second.Rows(Term.RefIndexes(1)).LsMean.Label
+                        .Difference.Label = First.Rows(k).LsMean.Label & StringTable.ReadString(1753) & Second.Rows(RefRow).LsMean.Label
                         ComputeLsMean(.CoefficientSet, .Difference, MR, False, False)
                     End With
                     With Term.Controls(r)
@@ -321,18 +323,18 @@ Friend Module LeastSquaresMeans
                                             Case _AlternativeHypo.NotEqual
                                                 ' The critical value and p-level come from the level
                                                 ' counts rather than from DenDF.
-                                                .Adjusted.T = ComputeTStatistic(Alternative, First.RefIndexes(1), k, Term.NumLevels, Counts, MR.ConfLevel)
-                                                .Adjusted.ProbLevel = FindCriticalValue(Alternative, First.RefIndexes(1), k, Term.NumLevels, Counts, MR.AlphaTests, .Adjusted.Mean, .Adjusted.SE)
+                                                .Adjusted.T = ComputeTStatistic(Alternative, RefRow, k, Term.NumLevels, Counts, MR.ConfLevel)
+                                                .Adjusted.ProbLevel = FindCriticalValue(Alternative, RefRow, k, Term.NumLevels, Counts, MR.AlphaTests, .Adjusted.Mean, .Adjusted.SE)
                                                 .Adjusted.LCL = .Adjusted.Mean - Abs(.Adjusted.T) * .Adjusted.SE
                                                 .Adjusted.UCL = .Adjusted.Mean + Abs(.Adjusted.T) * .Adjusted.SE
                                             Case _AlternativeHypo.LessThan
-                                                .Adjusted.T = ComputeTStatistic(Alternative, First.RefIndexes(1), k, Term.NumLevels, Counts, MR.ConfLevel)
-                                                .Adjusted.ProbLevel = FindCriticalValue(Alternative, First.RefIndexes(1), k, Term.NumLevels, Counts, MR.AlphaTests, .Adjusted.Mean, .Adjusted.SE)
+                                                .Adjusted.T = ComputeTStatistic(Alternative, RefRow, k, Term.NumLevels, Counts, MR.ConfLevel)
+                                                .Adjusted.ProbLevel = FindCriticalValue(Alternative, RefRow, k, Term.NumLevels, Counts, MR.AlphaTests, .Adjusted.Mean, .Adjusted.SE)
                                                 .Adjusted.LCL = -1.7E+308
                                                 .Adjusted.UCL = .Adjusted.Mean + .Adjusted.T * .Adjusted.SE
                                             Case _AlternativeHypo.GreaterThan
-                                                .Adjusted.T = ComputeTStatistic(Alternative, First.RefIndexes(1), k, Term.NumLevels, Counts, MR.ConfLevel)
-                                                .Adjusted.ProbLevel = FindCriticalValue(Alternative, First.RefIndexes(1), k, Term.NumLevels, Counts, MR.AlphaTests, .Adjusted.Mean, .Adjusted.SE)
+                                                .Adjusted.T = ComputeTStatistic(Alternative, RefRow, k, Term.NumLevels, Counts, MR.ConfLevel)
+                                                .Adjusted.ProbLevel = FindCriticalValue(Alternative, RefRow, k, Term.NumLevels, Counts, MR.AlphaTests, .Adjusted.Mean, .Adjusted.SE)
                                                 .Adjusted.LCL = .Adjusted.Mean - .Adjusted.T * .Adjusted.SE
                                                 .Adjusted.UCL = -1.7E+308
                                         End Select
