@@ -495,6 +495,7 @@ Partial Module LegendDrawing
                                                     TextStruct.Color = BPStruct.Legend.TextLabels(1).TxT.Color
 
                                                 Case 1
+                                                    objLine = AxisHelper.ResolveLineFormat(m, ThisLine.Line, BPStruct.Box.Side(0).OutlierMildSymbols)
                                                     TextStruct.Color = AxisScaling.GetFillArgb(objLine.Fill)
                                                     TextStruct.Transparency = objLine.Transparency
                                             End Select
@@ -746,6 +747,8 @@ Partial Module LegendDrawing
                                                 ' 40 and length 30 start it 5 in.
                                                 LineStartX = CInt(LineStartX + (BPStruct.Legend.Entry(BPStruct.Legend.EntryId).SymbolSpace - LineLength) / 2)
                                                 LineEndX = LineStartX + LineLength
+
+                                                AxisHelper.DrawGroupedSegment(0, LineStartX, CentreY, LineEndX, LineEndY, ThisLine.Line, g)
 
 
                                                 TextStartX = BPStruct.Legend.Left + BPStruct.Legend.MarginInside(0) _
