@@ -349,13 +349,13 @@ Partial Module LegendDrawing
                         '   and need to be able to scale correctly.
                         If O = 1 Then
                             ' Y moves to the axis midpoint only when the axis lies wholly on one
-                            ' side of zero; an axis of 2 to 10 puts Y at 6. This step has no
-                            ' -1.7E+308 check, so a marked value is moved too.
-                            If (MaxYAxis > 0.0 And MinYAxis > 0.0) Or (MaxYAxis < 0.0 And MinYAxis < 0.0) Then
+                            ' side of zero; an axis of 2 to 10 puts Y at 6. Values equal to
+                            ' -1.7E+308 are left as they are.
+                            If Plot(K).Y <> -1.7E+308 And ((MaxYAxis > 0.0 And MinYAxis > 0.0) Or (MaxYAxis < 0.0 And MinYAxis < 0.0)) Then
                                 Plot(K).Y = (MaxYAxis + MinYAxis) / 2.0
                             End If
                         End If
-                        If Plot(K).ErrY.UserDelta <> -1.7E+308 Then Plot(K).ErrY.UserDelta = (MaxYAxis + MinYAxis) / 3.0
+                        If Plot(K).ErrY.UserDelta <> -1.7E+308 Then Plot(K).ErrY.UserDelta = (MaxYAxis - MinYAxis) / 3.0
                         If Plot(K).ErrY.UserLowerBound <> -1.7E+308 Then Plot(K).ErrY.UserLowerBound = Plot(K).Y - ((MaxYAxis - MinYAxis) / 3.0)
                         If Plot(K).ErrY.UserUpperBound <> -1.7E+308 Then Plot(K).ErrY.UserUpperBound = Plot(K).Y + ((MaxYAxis - MinYAxis) / 3.0)
 
