@@ -3,6 +3,9 @@ Imports Reporting.LegendStructures
 
 Namespace Reporting
 Partial Module LegendDrawing
+	' True while DrawLegend lays out only the main section for a combination chart.
+	Private drawingNestedLegendSection As Boolean
+
 	''' <summary>
 	''' Lays out the legend sections in EntryOrder, from 0 to NumEntryOrder inclusive. pass 1
 	''' measures, pass 2 stores positions and sizes, and pass 3 draws.
@@ -16,12 +19,16 @@ Partial Module LegendDrawing
 		Dim savedSections1 As Integer
 		Dim savedSections2 As Integer
 
-		' Entry ids restart at zero on every pass. DrawLegendLabels increments before use, so the
+		' Entry ids restart at zero on every pass, except inside a combination section, which
+		' continues the numbering. DrawLegendLabels increments before use, so the
 		' first entry is 1, and passes 2 and 3 can read the Entry slot filled earlier only if
 		' every pass visits the same entries in the same order.
-		plot.Legend.EntryId = 0
+		If Not drawingNestedLegendSection Then
+			plot.Legend.EntryId = 0
+		End If
 
 		For entryIndex = 0 To plot.Legend.NumEntryOrder
+			If drawingNestedLegendSection AndAlso plot.Legend.EntryOrder(entryIndex) <> 0 Then Continue For
 			Select Case plot.Legend.EntryOrder(entryIndex)
 				Case 0
 					'Legend is laid out with box plots
@@ -104,7 +111,12 @@ Partial Module LegendDrawing
 								plot.Box.NumSections = 0
 							End If
 
-							Call DrawLegend(pass, plot, gr)
+							drawingNestedLegendSection = True
+							Try
+								Call DrawLegend(pass, plot, gr)
+							Finally
+								drawingNestedLegendSection = False
+							End Try
 
 							plot.Formtype = _FormType.ComboFrm1
 							plot.Box.NumSections = savedSections1
@@ -130,11 +142,17 @@ Partial Module LegendDrawing
 								plot.Box.NumSections = 0
 							End If
 
-							Call DrawLegend(pass, plot, gr)
+							drawingNestedLegendSection = True
+							Try
+								Call DrawLegend(pass, plot, gr)
+							Finally
+								drawingNestedLegendSection = False
+							End Try
 
 							plot.Formtype = _FormType.ComboFrm2
 							plot.Box.NumSections = savedSections2
 					End Select
+					If drawingNestedLegendSection Then Exit For
 				Case 1
 					Call DrawBoxPlotLegend(pass, plot, gr) 'Legend is laid out with the reference labels
 				Case 2
@@ -406,8 +424,8 @@ Partial Module LegendDrawing
 
 						If textHeight < rowHeight Then
 							Dim rowGap As Single
-							rowGap = Math.Abs(entryHeight - textHeight)
-							textTop = CInt(textTop + rowGap * 0.5)
+							rowGap = Math.Abs(rowHeight - textHeight)
+							textTop = CInt(rowTop + rowGap * 0.5)
 						End If
 
 						Call PlotFormFactory.DrawTextLine(textLine, textWidth, entryHeight, CInt(textLeft), textTop, 1, gr)
