@@ -72,9 +72,9 @@ Partial Module LegendDrawing
             HalfLength = Length / 2.0#
             GapD = CDbl(Gap)
             ' When the gap is at least half the length, it is lowered in steps of 1 until it is
-            ' below the full length, and never below 0.
+            ' below half the length, and never below 0.
             If HalfLength - GapD <= 0.0# Then
-                Do Until Length - GapD > 0.0# Or GapD <= 0.0#
+                Do Until HalfLength - GapD > 0.0# Or GapD <= 0.0#
                     GapD = GapD - 1
                 Loop
                 If GapD < 0.0# Then
