@@ -611,7 +611,7 @@ Partial Module LegendLayout
             End If
         End Sub
 
-        Friend Sub ValidateSymbolRefs(count As Integer, ByRef legend As LegendType, ByRef groups As SymbolGroupsStructure)
+        Friend Sub ValidateSymbolRefs(ByRef count As Integer, ByRef legend As LegendType, ByRef groups As SymbolGroupsStructure)
             Dim column As Integer = 0
             For index As Integer = 1 To legend.NumSLab
                 With legend.SymbolLabels(index)
