@@ -264,7 +264,7 @@ Partial Friend Module LegendLayout
           Sym.PcntSize = 100
           Select Case Symbol
             Case _LegendDisplaySymbols.Symbols
-              If Leg.GLabUseActualSymSize = 1 Then
+              If SymSize = _LegendSymbolSize.Font Then
                 Sym.BorderWidth = Sym.BorderWidth * (THTE.Font.Size / 8) 'we are going to slow this down by the ratio
               End If
             Case _LegendDisplaySymbols.Squares
