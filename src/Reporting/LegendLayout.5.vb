@@ -181,8 +181,10 @@ Partial Module LegendLayout
 								Case 0 'fixed
 									If legend.GLabUseActualSymSize = 1 Then Symbol.BorderWidth = Symbol.BorderWidth * (TextDef.Font.Size / 8)
 								Case 1 'scaled to text
+									Symbol.Shape.Value = -4
 									Symbol.BorderWidth = 0
 								Case 2 'no symbol
+									Symbol.Shape.Value = -1
 									Symbol.BorderWidth = 0
 							End Select
 						Case 3 'Graph
