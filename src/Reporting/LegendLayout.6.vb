@@ -68,6 +68,7 @@ hj:                     : If .CustomLayout = 0 Then
 									Case 0 : radius0 = (textHeight / 3.4) * baseScale * groupScale : slice.Shape.Value = 0 : slice.BorderWidth = 0 : slice.Radius = radius0 : slice.PcntSize = 100
 									Case 1 : radius1 = (textHeight / 3.4) * baseScale * groupScale : slice.Shape.Value = 1 : slice.BorderWidth = 0 : slice.Radius = radius1 : slice.PcntSize = 100
 									Case 2 : radius2 = (textHeight / 3.4) * baseScale * groupScale : slice.Shape.Value = 2 : slice.BorderWidth = 0 : slice.Radius = radius2 : slice.PcntSize = 100
+									Case 3 : slice.Radius = (textHeight / 3.4) * baseScale * groupScale : slice.Shape.Value = 3 : slice.BorderWidth = 0 : slice.PcntSize = 100
 								End Select
 								.SymRadius = slice.Radius
 							Case 2
