@@ -121,9 +121,8 @@ Partial Module LegendLayout
                 legend.Entry(rowEntry).MaxHeight = rowHeight
                 legend.Entry(rowEntry).MaxTitleHeight = rowTitleHeight
             Next
-            ' Reads the previous entry's spacing, so for the first entry Entry(0) must exist.
-            hort = hort + legend.Entry(entryIndex - 1).VerticalSpace
-            If columnEntry > 1 Then hort = hort + (legend.MarginInsideBetweenColumns + legend.Entry(entryIndex - 1).VerticalSpace)
+            ' The previous entry's spacing is already in hort through its entryWidth.
+            If columnEntry > 1 Then hort = hort + legend.MarginInsideBetweenColumns
             legend.Entry(entryIndex).HortSymbol = hort
             legend.Entry(entryIndex).SymbolSpace = legend.Entry(entryIndex).WidthSymbol
             legend.Entry(entryIndex).HortText = hort + symbolWidth
@@ -193,7 +192,7 @@ Partial Module LegendLayout
                 If temp.MaxTitleWidth(col) < legend.Entry(entryIndex).TitleWidth Then temp.MaxTitleWidth(col) = legend.Entry(entryIndex).TitleWidth
                 If temp.MaxSymWidth(col) < legend.Entry(entryIndex).WidthSymbol Then temp.MaxSymWidth(col) = legend.Entry(entryIndex).WidthSymbol
                 If temp.MaxTextWidth(col) < legend.Entry(entryIndex).WidthText Then temp.MaxTextWidth(col) = legend.Entry(entryIndex).WidthText
-                temp.MaxColHeight(col) += legend.Entry(entryIndex).Height + legend.Entry(prevIndex).TitleHeight
+                temp.MaxColHeight(col) += legend.Entry(entryIndex).Height + If(row > 1, legend.Entry(prevIndex).TitleHeight, 0)
             Next
             temp.MaxColHeight(col) += legend.Entry(entryIndex).TitleHeight
         Next
