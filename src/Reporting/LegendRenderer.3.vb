@@ -3,6 +3,8 @@ Imports ZENDEZO
 Namespace Reporting
     Partial Module LegendRenderer
 
+        Private DrawingCombinedLegend As Boolean
+
         ''' <summary>
         ''' Unscales and sorts the plotted values, records each sorted value's group and label, and
         ''' hands them to LoadBoxPlot for per-group summaries.
@@ -231,10 +233,11 @@ Namespace Reporting
 
             Dim k, i1, i2, ShowSectionBoxPlot As Integer
 
-            ViolinPlot.Legend.EntryId = 0
+            If Not DrawingCombinedLegend Then ViolinPlot.Legend.EntryId = 0
             ' The loop upper bound is inclusive, so EntryOrder must have NumEntryOrder + 1
             ' elements.
             For k = 0 To ViolinPlot.Legend.NumEntryOrder
+                If DrawingCombinedLegend AndAlso ViolinPlot.Legend.EntryOrder(k) <> 0 Then Continue For
                 Select Case ViolinPlot.Legend.EntryOrder(k)
                     Case 0
                         Select Case ViolinPlot.Formtype
@@ -295,7 +298,9 @@ Namespace Reporting
                                     ViolinPlot.Formtype = Enums._FormType.BoxPlotFrm1
                                     ViolinPlot.Box.NumSections = 0
                                 End If
+                                DrawingCombinedLegend = True
                                 Call DrawLegendEntries(d, ViolinPlot, g)
+                                DrawingCombinedLegend = False
                                 ViolinPlot.Formtype = Enums._FormType.DblDendroFrm
                                 ViolinPlot.Box.NumSections = ShowSectionBoxPlot
                             Case Enums._FormType.ViolinPlotFrm2
@@ -317,7 +322,9 @@ Namespace Reporting
                                     ViolinPlot.Formtype = Enums._FormType.BoxPlotFrm2
                                     ViolinPlot.Box.NumSections = 0
                                 End If
+                                DrawingCombinedLegend = True
                                 Call DrawLegendEntries(d, ViolinPlot, g)
+                                DrawingCombinedLegend = False
                                 ViolinPlot.Formtype = Enums._FormType.ViolinPlotFrm2
                                 ViolinPlot.Box.NumSections = ShowSectionBoxPlot
                         End Select
