@@ -277,6 +277,7 @@ Partial Module LegendRenderer
 										symbol.BorderWidth = symbol.BorderWidth * (textLine.Font.Size / 12)
 									End If
 								Case 1
+									symbol.Shape.Value = -4
 									symbol.BorderWidth = 0
 							End Select
 						Case 3
