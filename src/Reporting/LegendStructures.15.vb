@@ -470,7 +470,7 @@ Partial Module LegendStructures
             NumWords = SeriesModule.SplitByString(LineStr, TheseDelims, Words)
             ' Five or fewer words is treated as no usable record; the line falls back to the same
             ' defaults SetStyle gives with a one-pixel base width and a light gray fill.
-            If NumWords <= 4 Then
+            If NumWords <= 5 Then
                 SetStyle(0, 0, 0, 1, Color.LightGray)
                 Exit Sub
             End If
