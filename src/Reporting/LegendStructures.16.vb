@@ -410,7 +410,7 @@ Partial Module LegendStructures
             tempstr = tempstr & sep & Me.LineAddEnds.Serialize
             ' Txt is written as is and read back as the last piece. Text containing the separator
             ' would be cut there on reading.
-            tempstr = tempstr & sep & Me.Txt.ToString
+            tempstr = tempstr & sep & Me.Txt
 
             Return tempstr
 
