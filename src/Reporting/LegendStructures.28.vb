@@ -291,6 +291,37 @@ Partial Module LegendStructures
             e = e & d & Line45FillActive.ToString
             e = e & d & Line45FillDirection.ToString
             e = e & d & Line45FillTransparency.ToString
+            e = e & d & YErrBar.Version.ToString
+            e = e & d & YErrBar.Active.ToString
+            e = e & d & YErrBar.ShowErrorBars.ToString
+            e = e & d & YErrBar.CenterType.ToString
+            e = e & d & YErrBar.RawDataLoc.ToString
+            e = e & d & YErrBar.ErrorBarType.ToString
+            e = e & d & YErrBar.ErrorBarTypeMedian.ToString
+            e = e & d & YErrBar.Multiplier
+            e = e & d & YErrBar.CILevel
+            e = e & d & YErrBar.PercentileLow
+            e = e & d & YErrBar.PercentileHigh
+            e = e & d & YErrBar.Line.Serialize
+            e = e & d & YErrBar.Direction.ToString
+            e = e & d & YErrBar.ShowCrossBars.ToString
+            e = e & d & YErrBar.CrossbarPercentWidth.ToString
+            e = e & d & XErrBar.Version.ToString
+            e = e & d & XErrBar.Active.ToString
+            e = e & d & XErrBar.ShowErrorBars.ToString
+            e = e & d & XErrBar.CenterType.ToString
+            e = e & d & XErrBar.RawDataLoc.ToString
+            e = e & d & XErrBar.ErrorBarType.ToString
+            e = e & d & XErrBar.ErrorBarTypeMedian.ToString
+            e = e & d & XErrBar.Multiplier
+            e = e & d & XErrBar.CILevel
+            e = e & d & XErrBar.PercentileLow
+            e = e & d & XErrBar.PercentileHigh
+            e = e & d & XErrBar.Line.Serialize
+            e = e & d & XErrBar.Direction.ToString
+            e = e & d & XErrBar.ShowCrossBars.ToString
+            e = e & d & XErrBar.CrossbarPercentWidth.ToString
+            e = e & d & RawDataSymbols.Serialize
             e = e & d & CombineGroups.ToString
             Return e
         End Function
