@@ -15,9 +15,9 @@ Partial Module LegendStructures
             sarray(0) = ","
             NA = SeriesModule.SplitByString(S, GlobalSettings.LocalizedTextFour, sarray)
 
-            ' A string with six fields or fewer falls back to defaults. A full record holds eight
+            ' A string with seven fields or fewer falls back to defaults. A full record holds eight
             ' fields, read from index 1 on.
-            If NA <= 6 Then
+            If NA <= 7 Then
                 Version = 0
                 Active = 0
                 MaxPetals = 40
