@@ -191,9 +191,9 @@ Partial Module LegendStructures
       ' Nested strings from DotFill, Fill, Frame and FrameAddEnds each sit in one piece, so they
       ' must not contain this separator or the field count and order shift.
       NumItems = SeriesModule.SplitByString(S, GlobalSettings.LocalizedTextTwentyTwo, Items)
-      ' Seventeen or fewer pieces is treated as an incomplete record: every saved field comes from
+      ' Nineteen or fewer pieces is treated as an incomplete record: every saved field comes from
       ' ApplyDefaults(1) rather than being read partway.
-      If NumItems <= 17 Then
+      If NumItems <= 19 Then
         ApplyDefaults(1)
       Else
         ' Fields are read from index 1 onward in exactly the order ToSerializedString writes them.
