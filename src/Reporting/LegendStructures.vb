@@ -465,7 +465,7 @@ Partial Module LegendStructures
             '
             count = SeriesModule.SplitByString(d, GlobalSettings.LocalizedTextEleven, list)
             '
-            If (count <= 8) Then
+            If (count <= 9) Then
                 ' Short text resets every field, with BarWidth, Fill, Fill1, Sym and Symbol reset
                 ' through their own parsers.
                 Version = 0
