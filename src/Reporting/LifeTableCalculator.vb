@@ -365,7 +365,7 @@ Module LifeTableCalculator
                         ' Hazard rate in actuarial form, 2q / (width × (1 + p)). For example, 2 ×
                         ' 0.167 / (5 × 1.833) = 0.036.
                         Cells(J, i2).BoundLimits.Value = 2.0# * Cells(J, i2).Mean3 / Cells(J, i2).Estimate / (1.0# + Cells(J, i2).Ratio)
-                        Cells(J, i2).EstimateLimits.SE = wic * Cells(J, i2).Mean3 / Math.Sqrt(Cells(J, i2).Estimate) * Math.Sqrt(Math.Abs(sumh + Cells(J, i2).Ratio / Cells(J, i2).Rate / Cells(J, i2).Mean3))
+                        Cells(J, i2).EstimateLimits.SE = wic * Cells(J, i2).Mean3 / Cells(J, i2).Estimate * Math.Sqrt(Math.Abs(sumh + Cells(J, i2).Ratio / Cells(J, i2).Rate / Cells(J, i2).Mean3))
                         Cells(J, i2).BoundLimits.SE = Math.Sqrt(Math.Abs(Cells(J, i2).Rate * Cells(J, i2).Mean3))
 
                         If Cells(J, i2).BoundLimits.SE > 0.0# Then
