@@ -24,7 +24,13 @@ Namespace Reporting
                 _rowValues2(2) = ListSamples.FormatNumberValue(_poisSumResults(CurrentVar).LogLike, _formatCodes(6))
                 ' Scales the step's log-likelihood between Sd and Cv, so it is 0 at Sd and 1 at
                 ' Cv. With Sd = -100, Cv = -60 and LogLike = -80 it gives 0.5.
-                _aicValue = (_poisSumResults(CurrentVar).LogLike - _context.Sd) / (_context.Cv - _context.Sd)
+                If _context.Cv > _context.Sd Then
+                    _aicValue = (_poisSumResults(CurrentVar).LogLike - _context.Sd) / (_context.Cv - _context.Sd)
+                Else
+                    ' Without a positive range from Sd to Cv the scale is undefined, so
+                    ' -1.7E+308 fills the column.
+                    _aicValue = -1.7E+308
+                End If
                 ' Twice the gap to Cv. With Cv = -60 and LogLike = -80 it gives 40.
                 _powerTarget = 2.0# * (_context.Cv - _poisSumResults(CurrentVar).LogLike)
                 _rowValues2(3) = ListSamples.FormatNumberValue(_aicValue, _formatCodes(13))
