@@ -229,7 +229,7 @@ Namespace Reporting
 
             ProcDataHelpers.ResetVariable(_context.Model.Vars(_context.Capacity))
             For CurrentVar = 1 To _context.Events
-                ProcDataHelpers.ResetVariable(_context.Model.Vars(_context.Strata + CurrentVar + _context.Model.Intercept))
+                ProcDataHelpers.ResetVariable(_context.Model.Vars(_context.Strata + CurrentVar))
             Next
 
             ReDim _context.Model.VLab(_context.Cohorts)
