@@ -219,6 +219,7 @@ Partial Friend NotInheritable Class LikelihoodCalculator2
 			Call ModelFitter.FitPanelModel(_context, _secondarySubModel, Entries, _owningPanel)
 
 			_subModel = CType(_secondarySubModel.Clone(), PRSubModelType)
+			_subModel.LLBest = _meanValue
 
 			_context.Iterations = _subModel.Iterations
 			_context.LogLike = _subModel.LogLike
