@@ -124,7 +124,7 @@ Partial Friend NotInheritable Class LikelihoodCalculator2
                                     End If
                                 Case 6
                                     If .Group = 0 And .Mode = 0 And .Flag = 0 Then
-                                        ProcDataHelpers.StoreDouble(.Gamma * _context.Sensitivity, _rowIndex, CurrentVar, 0)
+                                        ProcDataHelpers.StoreDouble(If(.Gamma <> -1.7E+308, .Gamma * _context.Sensitivity, -1.7E+308), _rowIndex, CurrentVar, 0)
                                     Else
                                         ProcDataHelpers.StoreDouble(-1.7E+308, _rowIndex, CurrentVar, 0)
                                     End If
