@@ -118,7 +118,7 @@ Partial Friend NotInheritable Class LikelihoodCalculator2
 
 		' Skew divides most targets below, so the rows are skipped when it is zero. The title and
 		' header are still written.
-		If _context.Skew = 0 Then Return
+		If _context.Skew <> 0 Then
 
 		' Rows 1 to Strata are strata. The next three are Capacity, MinSubjects and Order.
 		' Targets, MaxValues and MinValues must therefore hold index Strata + 3.
@@ -165,6 +165,7 @@ Partial Friend NotInheritable Class LikelihoodCalculator2
 				AutoReportModule.AppendValues(_rowValues2(1), 0, _rowValues2(2), Padding, _rowValues2(3), Padding, _rowValues2(4), Padding, Report, "", 0)
 			End If
 		Next CurrentVar
+		End If
 		AutoReportModule.ApplyKeepTogetherLayout(Report, MatrixPrintHelpers.Defaults.Center, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.[Double], 1.0!, 0.25!, 0.5!, 1, 0.5!, 0.5!, 0.5!, 0.5!, 0.25!, 0.25!, 0.25!, 0.5!, 0.5!)
 	End Sub
 
