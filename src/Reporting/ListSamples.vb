@@ -801,7 +801,7 @@ Finish:
         ' Each pass searches again from the start of the shortened text. An empty find, which
         ' InStr reports at position 1, matches nothing, as in ReplaceWithMode.
         Do Until position < 1 Or Len(find) < 1
-            text = Left(text, position - 1) & Right(text, Len(text) - position)
+            text = Left(text, position - 1) & Right(text, Len(text) - position - Len(find) + 1)
             position = InStr(text, find)
         Loop
     End Sub
@@ -845,7 +845,7 @@ Finish:
         ' replacement 5 gives 5 * 3 = 15 extra, and New Char(10 + 15) holds 26 characters. A
         ' shorter replacement makes growth negative, and Math.Max clamps it so the buffer never
         ' drops below the original length plus one.
-        growth = textLength \ findLength * (replaceLength - findLength)
+        growth = (textLength \ findLength) * (replaceLength - findLength)
         buffer = New Char(textLength + Math.Max(0, growth)) {}
         matchIndex = upperText.IndexOf(upperFind, position)
         While matchIndex <> -1
@@ -2173,6 +2173,8 @@ Finish:
             work = Trim(items(k))
             If work <> "" Then
                 partCount = SeriesModule.SplitByAnyChar(work, StringTable.ReadString(493439), bounds)
+                first = 0
+                last = 0
                 Select Case partCount
                     Case 1
                         If IsNumeric(bounds(1)) Then
