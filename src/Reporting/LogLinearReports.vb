@@ -881,11 +881,11 @@ Namespace Reporting
                                         LVector(5) = LVector(5) & StringTable.ReadString(195739)
                                         NoEstimates = True
                                     End If
-                                    If ProbBox < Stats.UpperLimit Then
+                                    If ProbBox >= 0 And ProbBox < Stats.UpperLimit Then
                                         LVector(6) = LVector(6) & StringTable.ReadString(195739)
                                         NoEstimates = True
                                     End If
-                                    If ProbHF < Stats.UpperLimit Then
+                                    If ProbHF >= 0 And ProbHF < Stats.UpperLimit Then
                                         LVector(7) = LVector(7) & StringTable.ReadString(195739)
                                         NoEstimates = True
                                     End If
