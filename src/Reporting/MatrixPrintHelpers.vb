@@ -191,6 +191,7 @@ Partial Module MatrixPrintHelpers
         For col = 0 To columnBound
             For row = 0 To rowBound
                 If grid(row, col) IsNot Nothing Then
+                    width = 0.0F
                     If ((row = 0) Or (row = 1)) And col = 0 Then
 
                         If Not skipHeaderRows Then
@@ -234,6 +235,8 @@ Partial Module MatrixPrintHelpers
         AutoReportModule.AdjustIndentForTrial(widths(0))
 
         canvas.Dispose()
+        boldFont.Dispose()
+        regularFont.Dispose()
         ' RELEASES THE COPY; ONLY widths IS RETURNED.
         ReDim grid(0, 0)
 
@@ -2052,7 +2055,7 @@ Partial Module MatrixPrintHelpers
                             h = h + a(row, k) * a(row, k)
                         Next k
                         fVal = a(row, l)
-                        sgn = Math.Sign(gVal)
+                        sgn = Math.Sign(fVal)
                         If sgn = 0.0# Then sgn = 1.0#
                         gVal = -Math.Sqrt(h) * sgn
                         offDiag(row) = scale * gVal
@@ -2416,6 +2419,7 @@ Partial Module MatrixPrintHelpers
             mp.PrintedTitle = Me.PrintedTitle
             mp.RowsPerCell = Me.RowsPerCell
             mp.SectionTitle = Me.SectionTitle
+            mp.SectionTreeTitleAdd = Me.SectionTreeTitleAdd
             mp.SectionSubTitle = Me.SectionSubTitle
             mp.SkipBlankLineAfterTitle = Me.SkipBlankLineAfterTitle
             mp.SkipTotal = Me.SkipTotal
