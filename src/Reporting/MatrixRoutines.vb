@@ -649,7 +649,7 @@ Module MatrixRoutines
             Next col
         Next row
         determinant = 1.0#
-        For pivot = 1 To size - 1
+        For pivot = 1 To size
             pivotCol = pivot
             maxValue = System.Math.Abs(augmented(pivot, pivotCol))
             maxRow = pivot
@@ -733,7 +733,7 @@ Module MatrixRoutines
         Next pivot
         ReDim inverse(size, width)
         For row = 1 To size
-            target = rowOrder(row)
+            target = row
             For col = 1 To size
                 inverse(target, col) = augmented(row, col + size)
             Next col
@@ -1231,7 +1231,7 @@ Module MatrixRoutines
                     Next k
                     fValue = leftVectors(i, i)
                     gValue = System.Math.Sqrt(sValue)
-                    gValue = -System.Math.Sign(fValue) * gValue
+                    If fValue >= 0.0# Then gValue = -gValue
                     hValue = fValue * gValue - sValue
                     leftVectors(i, i) = fValue - gValue
                     For j = l To colCount
@@ -1264,7 +1264,7 @@ Module MatrixRoutines
                     Next k
                     fValue = leftVectors(i, l)
                     gValue = System.Math.Sqrt(sValue)
-                    gValue = -System.Math.Sign(fValue) * gValue
+                    If fValue >= 0.0# Then gValue = -gValue
                     hValue = fValue * gValue - sValue
                     leftVectors(i, l) = fValue - gValue
                     For k = l To colCount
@@ -1375,6 +1375,7 @@ Module MatrixRoutines
                     sValue = 1.0#
                     For i = l To k
                         fValue = sValue * superDiagonal(i)
+                        superDiagonal(i) = cosine * superDiagonal(i)
                         If System.Math.Abs(fValue) + norm <> norm Then
                             gValue = singularValues(i)
                             hValue = System.Math.Sqrt(fValue * fValue + gValue * gValue)
@@ -1388,6 +1389,8 @@ Module MatrixRoutines
                                 leftVectors(j, nm) = yValue * cosine + zValue * sValue
                                 leftVectors(j, i) = -(yValue * sValue) + zValue * cosine
                             Next j
+                        Else
+                            Exit For
                         End If
                     Next i
                 End If
@@ -1418,7 +1421,7 @@ Module MatrixRoutines
                 ' k). fValue then starts the first rotation of the implicit step.
                 fValue = ((yValue - zValue) * (yValue + zValue) + (gValue - hValue) * (gValue + hValue)) / (2.0# * hValue * yValue)
                 gValue = System.Math.Sqrt(fValue * fValue + 1.0#)
-                signedRoot = System.Math.Sign(fValue) * System.Math.Abs(gValue)
+                If fValue >= 0.0# Then signedRoot = System.Math.Abs(gValue) Else signedRoot = -System.Math.Abs(gValue)
                 fValue = ((xValue - zValue) * (xValue + zValue) + hValue * (yValue / (fValue + signedRoot) - hValue)) / xValue
                 cosine = 1.0#
                 sValue = 1.0#
