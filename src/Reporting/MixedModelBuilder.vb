@@ -1563,6 +1563,7 @@ Namespace Reporting
                     Next p12
 
                     ' Match this with a pattern in the permutations
+                    PermId = 0
                     For p = 1 To NumPerms
 
                         ok = 0
@@ -1946,9 +1947,13 @@ Namespace Reporting
                                 ' Is this a constant
                                 If M.GroupModels(g).df(j).NumVars = 0 Then
 
-                                    ' Constant columns go only into Z. The sparse list in Cmd.H(g)
-                                    ' holds just the nonzero products built below.
+                                    ' Constant columns go into Z and into the sparse list in
+                                    ' Cmd.H(g), alongside the nonzero products built below.
                                     Z(n) = 1.0
+                                    p = p + 1
+                                    Cmd.H(g).Z(p) = 1.0
+                                    Cmd.H(g).i(p) = k
+                                    Cmd.H(g).N = p
 
                                 Else
 
