@@ -796,7 +796,7 @@ Module MixedModelCalculator
                                 Case 0
                                     .Hessian = -(.H1rs + .H3rs)
                                 Case 1
-                                    .Hessian = (-.H1rs + .H3rs) * 0.5#
+                                    .Hessian = -(.H1rs + .H3rs) * 0.5#
                                 Case Else
                                     .Hessian = (.H1rs + .H2rs + .H3rs) * 0.5#
                             End Select
@@ -879,7 +879,7 @@ Module MixedModelCalculator
         ReDim X(NRows, NCols)
         For i = 1 To NRows
             For j = 1 To NCols
-                X(i, j) = X2(i, j)
+                X(i, j) = X1(i, j)
             Next j
         Next i
     End Sub
