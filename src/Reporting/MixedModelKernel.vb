@@ -397,7 +397,9 @@ Module MixedModelKernel
                 Next
             Next
             ' R parameters get up to MaxTries draws, until ValidatePoolRoots sets ROKay to 1.
+            tStart = tIndex
             For attempt = 1 To state.MaxTries
+                tIndex = tStart
                 For rSet = 1 To state.NumRSets
                     For rGrp = 1 To state.Pool(workIndex).ParmR(rSet).NGrps
                         With state.Pool(workIndex).ParmR(rSet).Grp(rGrp)
@@ -491,6 +493,7 @@ Module MixedModelKernel
             '
         Next chain
         previousBest = state.Search.BestLikelihood
+        staleCount = 0
         ' User estimates skip the search: maxGen is 0, and the start goes straight to the final
         ' sync.
         If state.UserEst = 0 Then
@@ -502,7 +505,6 @@ Module MixedModelKernel
             state.Search.CurrentIter = generation
             ChartHelpers.PollForCancel()
             improvedCount = 0
-            staleCount = 0
             minLike = 1.7E+308
             maxLike = -1.7E+308
             ' A fresh permutation each generation picks each chain's base vector idxA, and
@@ -681,6 +683,8 @@ Module MixedModelKernel
                 If improvedCount = 0 Then
                     staleCount = staleCount + 1
                     If staleCount > 5 Then Exit For
+                Else
+                    staleCount = 0
                 End If
                 If maxLike <> 0.0# Then
                     state.Search.RelSpread = Math.Abs((maxLike - minLike) / maxLike)
