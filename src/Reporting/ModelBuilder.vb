@@ -415,7 +415,7 @@ Module ModelBuilder
 		End If
 		ProcDataHelpers.ResetVariable(model.Vars(model.YPos))
 		For resetIndex = 1 To model.NumCXVars
-			ProcDataHelpers.ResetVariable(model.Vars(resetIndex + model.NumNXVars + model.Intercept))
+			ProcDataHelpers.ResetVariable(model.Vars(resetIndex + model.NumNXVars))
 		Next
 		ReDim model.VLab(model.NumVars)
 		' Slot 0 holds the constant label that BuildLabels also uses for terms with no variables.
