@@ -8,10 +8,10 @@ Partial Friend NotInheritable Class ModelFitter2
 
         If Me.OutputMode = 2 Then
             ' Mode 2 prints the intercept Beta(1) rounded to single precision; any other mode
-            ' starts the equation with the text of 1.0F instead.
+            ' starts the equation with the intercept at full precision.
             ModelText = CStr(CSng(Fit.FPT.Beta(1)))
         Else
-            ModelText = CStr(1.0F)
+            ModelText = CStr(Fit.FPT.Beta(1))
         End If
 
         YExpression = ""
