@@ -35,6 +35,7 @@ Partial Friend NotInheritable Class ModelFitter2
 
       If ObsXs(CurObs) = -1.7E+308 Or ConfidenceLevel = -1.7E+308 Then
          PrevPredicted = -1.7E+308
+         ErrVariance = -1.7E+308
          ObsWeights(CurObs) = -1.7E+308
          ObsPredicted(CurObs) = -1.7E+308
       Else
@@ -194,10 +195,6 @@ Partial Friend NotInheritable Class ModelFitter2
          ConfidenceLevel = ErrScale
          ScaleZ = FitRoutines.BackTransformY(Fit.FPT.XTransNo, ObsY(SpareIndex))
 
-         If TermTotal <> 0 Then
-            ConfidenceLevel = FitRoutines.ApplyBiasTransform(Fit.FPT.YTransNo, ConfidenceLevel, Fit.FPT.Sgm2, Fit.FPT.LogSgm2)
-         End If
-
          If ConfidenceLevel <> -1.7E+308 Then
             ' Half-width is applied on the transformed scale before back-transforming.
             ResidualPower = Fit.FPT.TV * ScaleFactor
@@ -208,6 +205,7 @@ Partial Friend NotInheritable Class ModelFitter2
             SSScale = FitRoutines.BackTransformY(Fit.FPT.YTransNo, SSScale)
 
             If TermTotal <> 0 Then
+               ConfidenceLevel = FitRoutines.ApplyBiasTransform(Fit.FPT.YTransNo, ConfidenceLevel, Fit.FPT.Sgm2, Fit.FPT.LogSgm2)
                MinLambda = FitRoutines.ApplyBiasTransform(Fit.FPT.YTransNo, MinLambda, Fit.FPT.Sgm2, Fit.FPT.LogSgm2)
                SSScale = FitRoutines.ApplyBiasTransform(Fit.FPT.YTransNo, SSScale, Fit.FPT.Sgm2, Fit.FPT.LogSgm2)
             End If
