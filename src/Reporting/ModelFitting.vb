@@ -446,9 +446,9 @@ Module ModelFitting
     End Function
 
     ''' <summary>
-    ''' Builds one label per non-reference category. It starts with the signed first coefficient
-    ''' when there is an intercept, then adds magnitude and label for each term, joined by sign
-    ''' separators. The reference category stays empty.
+    ''' Builds one label per non-reference category. It starts with the signed first coefficient,
+    ''' with its label when there is no intercept, then adds magnitude and label for each later
+    ''' term, joined by sign separators. The reference category stays empty.
     ''' </summary>
     Public Sub BuildBetaLabels(ByRef Mdl As CoxModels.RegressionOutput, ByRef SubMod As RegressionMatrices.MLSubModelType, LCase As String, ByRef Labels() As String)
 
@@ -489,7 +489,7 @@ Module ModelFitting
 
                     ElseIf Len(Labels(i)) = 0 Then
 
-                        Labels(i) = cm & StringTable.ReadString(1149670) & D
+                        Labels(i) = BV & StringTable.ReadString(1149670) & D
                     Else
 
                         ' A coefficient of exactly zero is treated as positive.
