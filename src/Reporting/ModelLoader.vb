@@ -36,7 +36,7 @@ Partial Friend NotInheritable Class ModelLoader
 
         LoadModel(model, modelName, panelObjs)
         ' Each loading step reports failure through model.ErrorMessage. A non-empty message jumps
-        ' to exit2, which shows it and ends the sub without running the exit1 steps.
+        ' to exit2, which shows it and then runs the exit1 steps.
         If Len(model.ErrorMessage) > 0 Then GoTo exit2
         CorrelationMatrixBuilder.LoadObservations(model, PanelFrm)
         If Len(model.ErrorMessage) > 0 Then GoTo exit2
@@ -153,6 +153,7 @@ ErrHand:
 exit2:
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         Call SeriesModule.ShowFatalMessage(model.ErrorMessage)
+        GoTo exit1
     End Sub
 
 End Class
