@@ -468,7 +468,7 @@ Module ModelSetup2
         End If
         Call ProcDataHelpers.ResetVariable(model.Vars(model.YPos))
         For resetIndex = 1 To model.NumCXVars
-            Call ProcDataHelpers.ResetVariable(model.Vars(resetIndex + model.NumNXVars + model.Intercept))
+            Call ProcDataHelpers.ResetVariable(model.Vars(resetIndex + model.NumNXVars))
         Next resetIndex
         ReDim model.VLab(model.NumVars)
         ' Slot 0 carries the same label used for a term with no variables.
