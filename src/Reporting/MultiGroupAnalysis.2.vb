@@ -151,7 +151,9 @@ Partial Module MultiGroupAnalysis
             weightedSumSquares = 0
             For groupIndex = 1 To numGroups
                 sumSquaredRanks = sumSquaredRanks + groupSquaredRankSums(groupIndex)
-                weightedSumSquares = weightedSumSquares + groupSquaredRankSums(groupIndex) * groupSquaredRankSums(groupIndex) / numValues(groupIndex)
+                If numValues(groupIndex) > 0 Then
+                    weightedSumSquares = weightedSumSquares + groupSquaredRankSums(groupIndex) * groupSquaredRankSums(groupIndex) / numValues(groupIndex)
+                End If
             Next groupIndex
             meanSquaredRank = sumSquaredRanks / totalValues
             ' This is the variance of the squared ranks: (sum of r^4 - N*mean^2)/(N-1).
