@@ -44,7 +44,7 @@ Friend NotInheritable Class MultiRangeEditUndoAction
     Public Overrides Function PerformUndoAction(ByVal sender As Object) As Boolean
         If SaveUndoState() Then
             ' m_index is a 1-based row, and the sheet is 0-based.
-            m_Sheet.SetActiveCell(m_index - 1, Ranges(1).Column)
+            If RangeCount > 0 Then m_Sheet.SetActiveCell(m_index - 1, Ranges(1).Column)
             m_Sheet.Models.Selection.ClearSelection()
             Dim i As Integer
             For i = 1 To RangeCount
@@ -57,7 +57,7 @@ Friend NotInheritable Class MultiRangeEditUndoAction
             AppHost.Forms.GetActiveForm().GetSpread().SuspendLayout()
             Dim j As Integer
             For j = 1 To m_indexCount
-                ProcDataHelpers.WriteCellValue(AppHost.Forms.GetActiveForm().GetActiveSheet(), m_index, m_columns(j), m_oldValues(j))
+                ProcDataHelpers.WriteCellValue(m_Sheet, m_index, m_columns(j), m_oldValues(j))
             Next
             If Not m_arCopiedCells Then
                 AppHost.Forms.GetActiveForm().RefreshDisplay(AppEnums.DataProcessor.ShowActiveCell)
@@ -105,7 +105,7 @@ Friend NotInheritable Class MultiRangeEditUndoAction
 
     Public Overrides Function Undo(ByVal sender As Object) As Boolean
         AppHost.Forms.GetActiveForm().IsBusy = True
-        m_Sheet.SetActiveCell(m_index - 1, Ranges(1).Column)
+        If Me.RangeCount > 0 Then m_Sheet.SetActiveCell(m_index - 1, Ranges(1).Column)
         m_Sheet.Models.Selection.ClearSelection()
         Dim i As Integer
         For i = 1 To Me.RangeCount
@@ -121,6 +121,7 @@ Friend NotInheritable Class MultiRangeEditUndoAction
                     SheetFileHelpers.PasteTextToRange(Me.m_Sheet, Me.Ranges(j), Me.m_aSelectionString(j), False)
                 End If
             Else
+                AppHost.Forms.GetActiveForm().IsBusy = False
                 Return False
             End If
         Next
