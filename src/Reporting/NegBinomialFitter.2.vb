@@ -249,7 +249,7 @@ Namespace Reporting
 
             Call ProcDataHelpers.ResetVariable(Y.Mdl.Vars(Y.YPos))
             For K = 1 To Y.NumCXVars
-                Call ProcDataHelpers.ResetVariable(Y.Mdl.Vars(Y.NumNXVars + K + Y.Mdl.Intercept))
+                Call ProcDataHelpers.ResetVariable(Y.Mdl.Vars(Y.NumNXVars + K))
             Next K
 
             ReDim Y.Mdl.VLab(Y.NumVars)
