@@ -180,7 +180,7 @@ Namespace Reporting
                                             If Lambda > 0.0 And dfactor > 0.0 Then
                                                 Model.Grad(0) += .F * (DLLA + (.Y - .Mu) / (Lambda * dfactor))
                                             End If
-                                            D2LLA = DLLA * DLLA + .Mu * InvLambda2 / dfactor
+                                            D2LLA = DLLA * DLLA
                                             If dfactor > 0.0 Then
                                                 D2LLA += .Mu * InvLambda2 / dfactor
                                             End If
