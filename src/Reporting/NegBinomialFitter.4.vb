@@ -212,6 +212,7 @@ Namespace Reporting
 				_currentModel = CType(_bestModel.Clone(), ZENDEZO.NBSubModelType)
 				FitLogLikelihood(Prj, _currentModel, _dataRows, _notesPanel)
 				PTemp = CType(_currentModel.Clone(), ZENDEZO.NBSubModelType)
+				PTemp.LLBest = BestLL
 				Prj.Iterations = PTemp.Iterations
 				Prj.LogLike = PTemp.LogLike
 				If Prj.LogLike0 < Prj.LogLikeMax Then
