@@ -115,7 +115,7 @@ Namespace Reporting
                     ChiLL0 = -1.7E+308
                     ' -1.7E+308 marks an unavailable log-likelihood. The statistic is computed
                     ' only when neither input carries it.
-                    If (Not (Data.LogLikeMax = -1.7E+308)) And (Not (Data.LogLike = -1.7E+308)) Then
+                    If (Not (Data.LogLikeMax = -1.7E+308)) And (Not (Data.LogLike0 = -1.7E+308)) Then
                         ChiLL0 = 2.0# * (Data.LogLikeMax - Data.LogLike0)
                     End If
                     _rowValues(3) = ListSamples.FormatNumberValue(ChiLL0, _formatStrings(10))
