@@ -171,7 +171,11 @@ Partial Friend NotInheritable Class NegBinomialFitter
             ' Without an intercept no R2 is computed, and -1.7E+308 is passed to the formatter.
             R2 = -1.7E+308
             If SumX.Mdl.Intercept = 1 Then
-                R2 = (_summarySteps(J).LogLike - SumX.LogLike0) / (SumX.LogLikeMax - SumX.LogLike0)
+                If SumX.LogLikeMax > SumX.LogLike0 Then
+                    R2 = (_summarySteps(J).LogLike - SumX.LogLike0) / (SumX.LogLikeMax - SumX.LogLike0)
+                Else
+                    R2 = 0.0#
+                End If
             End If
 
             _rowValues(3) = ListSamples.FormatNumberValue(R2, _formatStrings(13))
