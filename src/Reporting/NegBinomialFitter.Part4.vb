@@ -197,7 +197,7 @@ Namespace Reporting
 			' Overall mean rate. For example, SumY = 30 and SumT = 10 give MuBar = 3.
 			d.MuBar = d.SumY / d.SumT
 			' Log-likelihood of the constant-rate model, with every mu set to MuBar·T.
-			d.LogLike0 = d.SumYLnT + Math.Log(Math.Abs(d.MuBar)) * d.SumY - d.MuBar * d.SumT - d.SumLogGammaY1
+			d.LogLike0 = d.SumYLnT + If(d.SumY <> 0, Math.Log(Math.Abs(d.MuBar)) * d.SumY, 0) - d.MuBar * d.SumT - d.SumLogGammaY1
 			' Saturated log-likelihood with mu = y: Σ(y ln y − y − lnΓ(y+1)).
 			d.LogLikeMax = d.SumYLnY - d.SumY - d.SumLogGammaY1
 			ReDim Preserve _dataRows(d.NumRows.Total)
