@@ -300,7 +300,7 @@ Namespace Reporting
                 Dim yp(ca.NumRows) As LegendStructures.PlotArrayType
                 count = 0
                 For row = 1 To _fitState.FPT.NumObs
-                    If _basisVector(row) <> -1.7E+308 Then
+                    If _targetVector(row) <> -1.7E+308 Then
                         If _responseVector(row) <> -1.7E+308 Then
                             count = count + 1
                             With yp(count)
