@@ -35,6 +35,7 @@ Namespace Reporting
             ComputeLeastSquares()
             If _xVector(_observationIndex) = -1.7E+308 Or _finalValue = -1.7E+308 Then
                 _previousValue = -1.7E+308
+                _predictedValue = -1.7E+308
                 _weightVector(_observationIndex) = -1.7E+308
                 _responseVector(_observationIndex) = -1.7E+308
             Else
@@ -166,9 +167,6 @@ Namespace Reporting
                 ComputeGradientAndError()
                 _finalValue = _errorValue
                 _sumValue = FitRoutines.BackTransformY(_fitState.FPT.XTransNo, _targetVector(_dataRowCount))
-                If _pendingCount <> 0 Then
-                    _finalValue = FitRoutines.ApplyBiasTransform(_fitState.FPT.YTransNo, _finalValue, _fitState.FPT.Sgm2, _fitState.FPT.LogSgm2)
-                End If
                 If _finalValue <> -1.7E+308 Then
                     ' The limits are built on the transformed scale and then back-transformed. A
                     ' decreasing transform can reverse their order, which is why they are swapped
@@ -180,6 +178,7 @@ Namespace Reporting
                     _minimumRadius = FitRoutines.BackTransformY(_fitState.FPT.YTransNo, _minimumRadius)
                     _critValue = FitRoutines.BackTransformY(_fitState.FPT.YTransNo, _critValue)
                     If _pendingCount <> 0 Then
+                        _finalValue = FitRoutines.ApplyBiasTransform(_fitState.FPT.YTransNo, _finalValue, _fitState.FPT.Sgm2, _fitState.FPT.LogSgm2)
                         _minimumRadius = FitRoutines.ApplyBiasTransform(_fitState.FPT.YTransNo, _minimumRadius, _fitState.FPT.Sgm2, _fitState.FPT.LogSgm2)
                         _critValue = FitRoutines.ApplyBiasTransform(_fitState.FPT.YTransNo, _critValue, _fitState.FPT.Sgm2, _fitState.FPT.LogSgm2)
                     End If
@@ -212,6 +211,8 @@ Namespace Reporting
         ''' </summary>
         Private Sub ComputeGradientAndError()
             If _fitState.FPT.NumParms > 0 Then
+                EvaluateObjective()
+                _errorValue = _finalValue
                 For _tempIndexA = 1 To _fitState.FPT.NumParms
                     _fitState.FPT.Gradient(_tempIndexA) = 0.0
                     If _fitState.FPT.FixedBound(_tempIndexA) <> 0.0 Then
