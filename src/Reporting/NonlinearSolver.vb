@@ -39,7 +39,7 @@ Module NonlinearSolver
 			population(member) = population(1).Clone
 			For ii = 1 To chart.Flags
 				candidate = population(1).Beta(ii) + (TextBuilder.NextDouble - 1) * chart.Threshold * (chart.Betas(ii).UpperBound - chart.Betas(ii).LowerBound)
-				If (population(member).Beta(ii) >= chart.Betas(ii).LowerBound And population(member).Beta(ii) <= chart.Betas(ii).UpperBound) Then
+				If (candidate >= chart.Betas(ii).LowerBound And candidate <= chart.Betas(ii).UpperBound) Then
 					population(member).Beta(ii) = candidate
 				End If
 			Next
@@ -352,6 +352,7 @@ StartIteration:
 					' bound 1 give 0.25.
 					For ii = 1 To chart.Flags
 						With chart.Betas(ii)
+							stepRatio = chart.StepSize
 							If (.T < 0) Then
 								stepRatio = (.LowerBound - .FBeta) / .T
 							ElseIf (.T > 0) Then
