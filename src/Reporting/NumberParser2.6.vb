@@ -42,8 +42,8 @@ Partial Module NumberParser2
             End If
 
             hue = hue / 60
-            ' Sector is 0 to 5 for hue below 360 degrees. Hue byte 255 gives sector 6, which falls
-            ' to Case Else.
+            If hue >= 6 Then hue = hue - 6
+            ' Sector is 0 to 5. Hue byte 255 (360 degrees) wraps to sector 0.
             sector = Int(hue)
             fraction = hue - sector
             pValue = brightness * (1 - saturation)
@@ -230,11 +230,11 @@ Partial Module NumberParser2
             Case StringTable.ReadString(565938)
                 ' Saved before any change so the last step can put it back. An unmatched kind
                 ' leaves savedColor at 0.
-                savedColor = CInt(CallByName(CObj(panel.Controls(StringTable.ReadString(565938)))(index), StringTable.ReadString(565852), CallType.Get))
+                savedColor = ColorTranslator.ToOle(CType(CallByName(CObj(panel.Controls(StringTable.ReadString(565938)))(index), StringTable.ReadString(565852), CallType.Get), Color))
             Case StringTable.ReadString(565943)
-                savedColor = CInt(CallByName(CObj(panel.Controls(StringTable.ReadString(565845)))(index), StringTable.ReadString(565852), CallType.Get))
+                savedColor = ColorTranslator.ToOle(CType(CallByName(CObj(panel.Controls(StringTable.ReadString(565845)))(index), StringTable.ReadString(565852), CallType.Get), Color))
             Case StringTable.ReadString(565950)
-                savedColor = CInt(CallByName(CObj(panel.Controls(StringTable.ReadString(565920)))(index), StringTable.ReadString(565852), CallType.Get))
+                savedColor = ColorTranslator.ToOle(CType(CallByName(CObj(panel.Controls(StringTable.ReadString(565920)))(index), StringTable.ReadString(565852), CallType.Get), Color))
         End Select
         Select Case controlKind
             Case StringTable.ReadString(565938)
