@@ -307,6 +307,7 @@ Partial Module NumberParser2
 
         counter = 0
         firstItem = 0
+        savedColors(0) = colorValue
 
         For itemNo = 1 To GlobalSettings.PaletteLimits.ItemCount
             If GlobalSettings.PaletteLimits.Items(itemNo).Kind = 2 Then
