@@ -47,6 +47,7 @@ Namespace Reporting
 			Core.Style.Gradient = Nothing
 			Core.Style.Texture = Nothing
 			Core.Style.Effect = Nothing
+			Core.Style.Callout = Nothing
 
 			Dim YValues(Core.Columns) As Double
 			Dim Weights(Core.Columns) As Double
