@@ -153,7 +153,7 @@ Friend NotInheritable Class PanelCombinationGenerator
                         CellDO(i, FacStr) = NNum(i)
                     End If
                 Next nc
-                If NNum(i) > 0 Then NNum(i) = NNum(i) + 1
+                If NNum(i) > 0 Then NNum(i) = NNum(i) Mod LevC(i) + 1
             Loop While FacStr < FacLet
             n2 = n2 * LevC(i)
         Next i
