@@ -87,7 +87,7 @@ Friend NotInheritable Class PanelExporter
                     End If
                 End If
             End If
-            baseName = Left(exportFile.Signature, Len(exportFile.Signature) - 4)
+            If Right(UCase(exportFile.Signature), 4) = StringTable.ReadString(1102102) Then baseName = Left(exportFile.Signature, Len(exportFile.Signature) - 4) Else baseName = exportFile.Signature
         End With
 
         fullPath = exportFile.Title
