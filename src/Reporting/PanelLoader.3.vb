@@ -216,6 +216,7 @@ Partial Module PanelLoader
 
 				' The two values swap places as well as being complemented, e.g. ".25 … .4 …"
 				' becomes ".6 … .75 …".
+				partCount = SeriesModule.SplitOnSpaces(Trim(text), parts)
 				parts(1) = CStr(1 - secondValue)
 				parts(3) = CStr(1 - firstValue)
 
@@ -438,7 +439,7 @@ Partial Module PanelLoader
 
 				' Each non-zero index read below must be no more than VariableCount + 1, or the
 				' Catch resets the matrix.
-				ReDim state.BetaValues(state.VariableCount + 1)
+				If Not skipBetas Then ReDim state.BetaValues(state.VariableCount + 1)
 
 				state.RowCount = 0
 				state.ColumnCount = 0
