@@ -383,7 +383,7 @@ Partial Public Structure LayoutState
 						' Numeric controls are positioned without advancing RunningOffset, so the
 						' next control measures from the same point.
 						o = RunningOffset + n + extra
-					Case FieldKind.Footer, FieldKind.Link
+					Case FieldKind.Footer, FieldKind.Picker, FieldKind.Link
 						RunningOffset += n + extra
 						o = RunningOffset
 						' A control taller than 24 pushes later controls down by the excess.
