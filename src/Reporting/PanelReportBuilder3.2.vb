@@ -473,9 +473,9 @@ Partial Friend NotInheritable Class PanelReportBuilder3
 				End Select
 			Loop Until _groupCount = _panelSettings.Strata(_currentIndex).LevelCount And _resultFlag = 1 Or _maxIterations = _totalCount
 			
-			' This test is checked even after a successful attempt. Success on exactly the
-			' _totalCount-th attempt is still reported as running out of attempts.
-			If _maxIterations = _totalCount Then
+			' This test applies only when the last attempt did not complete. Success on exactly
+			' the _totalCount-th attempt is accepted.
+			If _maxIterations = _totalCount And Not (_groupCount = _panelSettings.Strata(_currentIndex).LevelCount And _resultFlag = 1) Then
 				_errorMessage = StringTable.ReadString(1311319)
 				_errorMessage &= StringTable.ReadString(1311384)
 				If _panelSettings.StrataCount > 1 Then
