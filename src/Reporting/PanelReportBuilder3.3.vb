@@ -172,7 +172,7 @@ Partial Friend NotInheritable Class PanelReportBuilder3
 							_probabilities(tokenPos) = _probabilities(tokenPos - 1)
 						End If
 					Else
-						_probabilities(tokenPos) = _probabilities(tokenPos - 1)
+						_probabilities(tokenPos) = If(tokenPos = 1, 1, _probabilities(tokenPos - 1))
 					End If
 					_probabilitySum += _probabilities(tokenPos)
 				Next
@@ -198,9 +198,9 @@ Partial Friend NotInheritable Class PanelReportBuilder3
 				currentCell = firstCell
 
 				Do
-					If _allocations(order(currentCell)) > 0 Then
-						Do While total > _panelSettings.pk(_currentIndex).bvar
-							_allocations(order(currentCell)) -= 1
+					If _allocations(currentCell) > 0 Then
+						Do While total > _panelSettings.pk(_currentIndex).bvar AndAlso _allocations(currentCell) > 0
+							_allocations(currentCell) -= 1
 							_totalAllocated = _totalAllocated - 1
 							total = total - _counts(currentCell)
 						Loop
