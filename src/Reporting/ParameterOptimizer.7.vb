@@ -141,9 +141,6 @@ Namespace Reporting
             ' _sigmaSquared still holds the last perturbed prediction from the derivative loop, so
             ' the unperturbed prediction is read from _weightedSS.
             _sigmaSquared = _weightedSS
-            If _lowIndex <> 0 Then
-                _sigmaSquared = FitRoutines.ApplyBiasTransform(_plotParams.YTransNo, _sigmaSquared, _plotParams.Sgm2, _plotParams.LogSgm2)
-            End If
             If _sigmaSquared <> -1.7E+308 Then
                 _residualBase = _plotParams.TV * _boundWidth
                 _lastError = _sigmaSquared + _residualBase
@@ -152,6 +149,7 @@ Namespace Reporting
                 _lambdaMax = FitRoutines.BackTransformY(_plotParams.YTransNo, _lambdaMax)
                 _lastError = FitRoutines.BackTransformY(_plotParams.YTransNo, _lastError)
                 If _lowIndex <> 0 Then
+                    _aicValue = FitRoutines.ApplyBiasTransform(_plotParams.YTransNo, _aicValue, _plotParams.Sgm2, _plotParams.LogSgm2)
                     _lambdaMax = FitRoutines.ApplyBiasTransform(_plotParams.YTransNo, _lambdaMax, _plotParams.Sgm2, _plotParams.LogSgm2)
                     _lastError = FitRoutines.ApplyBiasTransform(_plotParams.YTransNo, _lastError, _plotParams.Sgm2, _plotParams.LogSgm2)
                 End If
