@@ -377,6 +377,7 @@ Namespace Reporting
                     used(1) = usedCount
                 End If
             Else
+                usedCount = 1
                 used(1) = 1
                 distinct(1, 1) = first
             End If
