@@ -763,6 +763,7 @@ Module PieChartDrawing
                 lf.Fill.Bounds.X = xmin
                 lf.Fill.Bounds.Y = ymin
             End If
+            If b IsNot Nothing Then b.Dispose()
             PlotRenderer3.CreateFillBrush(PlotFormFactory.PercentToAlpha(lf.Transparency), 1, lf.Fill, b)
             p = New System.Drawing.Pen(b, lf.Style.Width)
             PlotRenderer3.ApplyDashPattern(lf.Style.Pattern.PatternChoice, p)
@@ -1171,6 +1172,7 @@ Module PieChartDrawing
                 myRect = New RectangleF(x, y, dia, dia)
                 gr.FillEllipse(b, myRect)
                 If sp.BorderWidth > 0 Then
+                    b.Dispose()
                     PlotRenderer3.CreateFillBrush(PlotFormFactory.PercentToAlpha(sp.BorderColorTransparency), x2, f2, b)
                     p = New System.Drawing.Pen(b, sp.BorderWidth)
                     Try
@@ -1179,6 +1181,7 @@ Module PieChartDrawing
                         If p IsNot Nothing Then p.Dispose()
                     End Try
                 End If
+                b.Dispose()
             Case 0
                 x2 = 1
                 f1 = sp.Fill.Clone
@@ -1220,6 +1223,7 @@ Module PieChartDrawing
                 PlotRenderer3.BuildPolygonPoints(nsides, rotation, radius, xc, yc, points)
                 gr.FillPolygon(b, points)
                 If sp.BorderWidth > 0 Then
+                    b.Dispose()
                     PlotRenderer3.CreateFillBrush(PlotFormFactory.PercentToAlpha(sp.BorderColorTransparency), x2, f2, b)
                     p = New System.Drawing.Pen(b, sp.BorderWidth)
                     Try
@@ -1277,6 +1281,7 @@ Module PieChartDrawing
                 y3 = yc - pieDia / 2
                 gr.FillPie(b, y2, y3, pieDia, pieDia, theta, phi)
                 If sp.BorderWidth > 0 Then
+                    b.Dispose()
                     PlotRenderer3.CreateFillBrush(PlotFormFactory.PercentToAlpha(sp.BorderColorTransparency), 1, f2, b)
                     p = New System.Drawing.Pen(b, sp.BorderWidth)
                     Try
@@ -1491,11 +1496,10 @@ Module PieChartDrawing
                 LegendLayout.DrawPieLegendLabels(xydata, 1, pd, cg)  'Labels
                 LegendLayout.DrawPieLegendValues(xydata, 1, pd, cg)  'Values
                 LegendLayout.DrawPieLegendPercents(xydata, 1, pd, cg)  'Percents
-                ' Each ReDim replaces the array, so the size that remains is
-                ' LegendLabelsPercents.NumEntries + 10.
+                ' Each list's Entry array is sized to its own NumEntries + 10.
                 ReDim pd.LegendLabelsOut.Entry(pd.LegendLabelsOut.NumEntries + 10)
-                ReDim pd.LegendLabelsOut.Entry(pd.LegendLabelsValues.NumEntries + 10)
-                ReDim pd.LegendLabelsOut.Entry(pd.LegendLabelsPercents.NumEntries + 10)
+                ReDim pd.LegendLabelsValues.Entry(pd.LegendLabelsValues.NumEntries + 10)
+                ReDim pd.LegendLabelsPercents.Entry(pd.LegendLabelsPercents.NumEntries + 10)
                 LegendLayout.DrawPieLegendLabels(xydata, 2, pd, cg)  'Labels
                 LegendLayout.DrawPieLegendValues(xydata, 2, pd, cg)  'Values
                 LegendLayout.DrawPieLegendPercents(xydata, 2, pd, cg)  'Percents
@@ -1793,7 +1797,7 @@ RestoreLabels:
             ' missing-value test below always passes.
             v1 = 50.0
             v2 = 50.0
-            theta_val = Math.Atan(xydata(j1).Y)
+            theta_val = CSng(Abs(PlotFormFactory.UnscaleValue(xydata(j1).Y, pd.Axis(0).Scale, pd.Axis(0).LogBaseId)))
 
             group = Abs(xydata(j1).Group)
             If group = 0 Then
@@ -1808,8 +1812,8 @@ RestoreLabels:
 
                 'Draw slices
                 If model = 1 Then
-                    ' The sweep in degrees is 360 * Atan(Y) / sum2. For example, Y 1 gives 0.785,
-                    ' and with sum2 10 the sweep is about 28.3.
+                    ' The sweep in degrees is 360 * |Y| / sum2. For example, Y 1 with sum2 10
+                    ' gives a sweep of 36.
                     phi = 360 * theta_val / sum2
                     Select Case pd.PlotData.SliceDirection
                         Case 0
