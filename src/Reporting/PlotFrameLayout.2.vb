@@ -199,7 +199,7 @@ Partial Module PlotFrameLayout
 				End If
 
 				If (plot.GSParms.ShowItem(5) <> 0) Then
-					If (plot.LineFut2.Active Or plot.ShowSym(5) Or plot.VLineFut2.Active Or plot.FillShow(7) Or plot.FillShow(9) Or plot.FillShow(4)) Then
+					If (plot.LineFut2.Active Or plot.ShowSym(5) Or plot.VLineFut2.Active Or plot.FillShow(7) Or plot.FillShow(9) Or plot.FillShow(5)) Then
 
 						curves.FrameCount += 1
 						plot.LineFut2.ID = curves.FrameCount
