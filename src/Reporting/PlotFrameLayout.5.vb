@@ -563,9 +563,9 @@ Partial Module PlotFrameLayout
 							End Select
 						Case Else
 							If (p1 - p2) < 0 Then
-								ComputeAdjustedZ = (p1 - p2 + correction) / pooledSE
+								ComputeAdjustedZ = (p1 - p2 + correction + If(side = 1, -margin, margin)) / pooledSE
 							Else
-								ComputeAdjustedZ = (p1 - p2 - correction) / pooledSE
+								ComputeAdjustedZ = (p1 - p2 - correction + If(side = 1, -margin, margin)) / pooledSE
 							End If
 					End Select
 				Else
@@ -592,9 +592,9 @@ Partial Module PlotFrameLayout
 							End Select
 						Case Else
 							If (p1 - p2) < 0 Then
-								ComputeAdjustedZ = (p1 - p2 + correction) / unpooledSE
+								ComputeAdjustedZ = (p1 - p2 + correction + If(side = 1, -margin, margin)) / unpooledSE
 							Else
-								ComputeAdjustedZ = (p1 - p2 - correction) / unpooledSE
+								ComputeAdjustedZ = (p1 - p2 - correction + If(side = 1, -margin, margin)) / unpooledSE
 							End If
 					End Select
 				Else
