@@ -322,7 +322,7 @@ Partial Friend Module PlotFrameLayout
             ' With decay rate 0, entry times are uniform over [0, duration).
             result = duration * uniform
         Else
-            result = (duration * (1 - Exp((-decayRate * uniform)))) / (1 - Exp((-decayRate * duration)))
+            result = -Log(1 - uniform * (1 - Exp(-decayRate * duration))) / decayRate
         End If
         Return result
     End Function
@@ -537,7 +537,7 @@ Partial Friend Module PlotFrameLayout
         ' The event totals are passed back to the caller through the ByRef arguments.
         eventCount1 = totalEvents1
         eventCount2 = totalEvents2
-        If variance1 > 0 Or variance2 > 0 Then
+        If (variance1 > 0 Or variance2 > 0) And exposure1 > 0 And exposure2 > 0 Then
             result = (rate1 - rate2) / Sqrt(variance1 + variance2)
         Else
             result = -1.7E+308
@@ -613,7 +613,7 @@ Partial Friend Module PlotFrameLayout
         End If
         eventCount1 = totalEvents1
         eventCount2 = totalEvents2
-        If variance1 > 0 Or variance2 > 0 Then
+        If (variance1 > 0 Or variance2 > 0) And exposure1 > 0 And exposure2 > 0 Then
             ' tailOption 1 subtracts the margin here. ComputeAdjustedStatisticPlus adds it for the
             ' same tailOption.
             Select Case tailOption
@@ -696,7 +696,7 @@ Partial Friend Module PlotFrameLayout
         End If
         eventCount1 = totalEvents1
         eventCount2 = totalEvents2
-        If variance1 > 0 Or variance2 > 0 Then
+        If (variance1 > 0 Or variance2 > 0) And exposure1 > 0 And exposure2 > 0 Then
             Select Case tailOption
                 Case 1
                     result = (rate1 - rate2 + margin) / Sqrt(variance1 + variance2)
