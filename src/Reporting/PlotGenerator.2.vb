@@ -207,7 +207,7 @@ Partial Friend NotInheritable Class PlotGenerator
                 ' Upper must be strictly greater than lower. The start value may equal either
                 ' bound.
                 If UpperParams(ScanLimit) <= LowerBounds(ScanLimit) Then
-                    ResultMessage = GlobalSettings.UpdateMessages(582) & LabelNames(ValueCount) & StringTable.ReadString(37224)
+                    ResultMessage = GlobalSettings.UpdateMessages(582) & ParseText & StringTable.ReadString(37224)
                     GoTo PrintError
                 End If
                 If ParamValues(ScanLimit) < LowerBounds(ScanLimit) Or ParamValues(ScanLimit) > UpperParams(ScanLimit) Then
