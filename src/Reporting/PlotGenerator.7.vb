@@ -111,6 +111,9 @@ Namespace Reporting
 					End If
 				End If
 			Else
+				If FirstPassFlag = 1 Then
+					YValues(ObsIndex) = -1.7E+308
+				End If
 				PointState = 1
 				LastValue = -1.7E+308
 				PreviousValue = -1.7E+308
