@@ -275,6 +275,7 @@ Module PlotPresets
         Friend Function Clone() As Object
             Dim Z As New BlandAltmanType
 
+            Z.Agr = Agr
             Z.Alpha = Alpha
             Z.AlphaAssumptions = AlphaAssumptions
             Z.AlphaStr = AlphaStr
@@ -376,6 +377,7 @@ Module PlotPresets
             If Not (X2 Is Nothing) Then
                 Z.X2 = CType(X2.Clone, Double())
             End If
+            Z.D = CType(D.Clone, BlandMeasurementType)
             Z.X = CType(X.Clone, BlandMeasurementType)
             Z.Y = CType(Y.Clone, BlandMeasurementType)
 
