@@ -251,9 +251,9 @@ Module PlotRenderer
                 ElseIf Axis = HeatMapPlot.NumLegendTicks Then
                     TempS = ListSamples.FormatNumberValue(HeatMapPlot.X100, Lf)
                 Else
-                    ' For example, with 5 ticks and 10 steps, tick 2 reads X(4). CInt rounds
+                    ' For example, with 5 ticks and 10 steps, tick 3 reads X(5). CInt rounds
                     ' halves to even, and X must reach index NumSteps.
-                    StepIndex = CInt(Axis / HeatMapPlot.NumLegendTicks * HeatMapPlot.NumSteps)
+                    StepIndex = CInt((Axis - 1) / (HeatMapPlot.NumLegendTicks - 1) * HeatMapPlot.NumSteps)
                     TempS = ListSamples.FormatNumberValue(HeatMapPlot.X(StepIndex), Lf)
                 End If
                 PlotFormFactory.DrawTextAt(PlotHandle, TempS, LPx1, LPy1, HeatMapPlot.LegendRef.Label.Color, HeatMapPlot.LegendFont, 0, 0)
