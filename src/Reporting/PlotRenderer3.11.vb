@@ -35,7 +35,7 @@ Partial Module PlotRenderer3
 						ccc.TabStopWidth = (ccc.HyphenWidth / ccc.LeadingValue) * ccc.HyphenWidth / ccc.SpaceBefore
 					End If
 
-					ccc.PageWidth = ccc.MaxScale / ccc.BaselineOffset - ccc.PageHeight * ccc.MinScale / ccc.KerningAmount
+					ccc.PageWidth = ccc.MaxScale / ccc.KerningAmount - ccc.PageHeight * ccc.MinScale / ccc.KerningAmount
 				End If
 
 			' Example: KerningAmount 3, MinScale 6, MaxScale 12, LeadingValue 14, HyphenWidth 28
