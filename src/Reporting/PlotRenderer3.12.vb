@@ -111,7 +111,7 @@ Partial Module PlotRenderer3
                         For pos = 1 To count
                             fitted = stats.PageHeight * xValues(pos)
                             Dim term As Double = 0
-                            If (stats.SpaceAfter > 0) Then
+                            If (stats.LeadingValue > 0) Then
                                 term = xValues(pos)
                                 term = term * term / stats.LeadingValue
                             End If
