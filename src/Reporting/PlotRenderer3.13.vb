@@ -107,6 +107,7 @@ Partial Module PlotRenderer3
         ' The caller gets the copy, so the local brush can be disposed here.
         b = tb.Clone
         tb.Dispose()
+        gp.Dispose()
 
     End Sub
 
@@ -202,6 +203,7 @@ Partial Module PlotRenderer3
         tb.InterpolationColors = cb
         b = tb.Clone
         tb.Dispose()
+        gp.Dispose()
 
     End Sub
 
