@@ -90,6 +90,7 @@ Namespace Reporting
 						textFont = New Font(StringTable.ReadString(261), fontSize)
 						gr.DrawString(StringTable.ReadString(202328), textFont, Brushes.Black, textX, upperY)
 						gr.DrawString(StringTable.ReadString(8818), textFont, Brushes.Black, textX, lowerY)
+						textFont.Dispose()
 					Else
 						gr.FillRectangle(fillBrush, .Bounds)
 					End If 'Don't add RECTFILL as a choice.
@@ -159,6 +160,7 @@ Namespace Reporting
 						textFont = New Font(StringTable.ReadString(261), fontSize)
 						gr.DrawString(StringTable.ReadString(202328), textFont, Brushes.Black, textX, upperY)
 						gr.DrawString(StringTable.ReadString(8818), textFont, Brushes.Black, textX, lowerY)
+						textFont.Dispose()
 					Else
 						savedCenterFlag = .CenterFlag
 						' CenterFlag is forced to 1 only while the brush is built and then
