@@ -541,7 +541,7 @@ Partial Module PlotRenderer3
         Dim b As Bitmap
         Dim w As Integer = picbox.Width
         Dim h As Integer = picbox.Height
-        b = New Bitmap(w, w)
+        b = New Bitmap(w, h)
         ' A zero or negative width leaves the bitmap blank. It still replaces the picture box
         ' image, so any earlier border is cleared.
         If (m_Width > 0) Then
@@ -550,7 +550,7 @@ Partial Module PlotRenderer3
                 Using m_Pen2 = New Pen(m_Color, m_Width)
                     ' The rectangle is one pixel short of the bitmap size so that its right and
                     ' bottom edges stay inside it.
-                    g.DrawRectangle(m_Pen2, 0, 0, w - 1, w - 1)
+                    g.DrawRectangle(m_Pen2, 0, 0, w - 1, h - 1)
                 End Using
             End Using
         End If
