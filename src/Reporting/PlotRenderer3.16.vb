@@ -240,7 +240,7 @@ Partial Module PlotRenderer3
                 End With
             Next k
 
-            For kLow = 1 To half 'lower side of ellipse
+            For kLow = 1 To rest - 1 'lower side of ellipse
                 idx = idx + 1
                 With ellFuncData(idx)
                     ' On the first lower point IntervalScale still holds the last upper X, so the
