@@ -88,6 +88,8 @@ Namespace Reporting
 						' 4 gives exactly 2 and also lands in bin 2.
 						If xloc - iXnum <> 0 Then iXnum = iXnum + 1
 						If yloc - iYnum <> 0 Then iYnum = iYnum + 1
+						' Points outside the current axis limits fall in no bin and are not counted.
+						If xloc < 0 Or yloc < 0 Or iXnum > iNumXBins Or iYnum > iNumYBins Then Continue For
 						' A point at the axis minimum gives position 0, so it is moved into bin 1.
 						' Bin index 0 of PetCount is never counted or drawn.
 						If iXnum = 0 Then iXnum = 1
@@ -104,7 +106,7 @@ Namespace Reporting
 					' Finds the smallest j with j * MaxPetals > iMaxInCell, and each petal then
 					' stands for j points. With a busiest cell of 25 and MaxPetals 10, j is 3, and
 					' that cell draws 9 petals. CLng keeps the product from overflowing Integer.
-					For j = 1 To iMaxInCell
+					For j = 1 To iMaxInCell + 1
 						If CLng(j) * Sc.Sun.MaxPetals > iMaxInCell Then
 							NumberOfPetals = j
 							Exit For
