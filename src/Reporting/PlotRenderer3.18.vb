@@ -42,7 +42,7 @@ Partial Module PlotRenderer3
                 Dim RawY As Double = PlotFormFactory.UnscaleValue(PA(Kk).Y, U.Axis(0).Scale, U.Axis(0).LogBaseId)
                 ' If either unscaled coordinate equals -1.7E+308, the point is left out of the
                 ' counts.
-                If (Not RawX = -1.7E+308 And Not RawY = -1.7E+308) AndAlso (Not U.Sun.Active = 0 And B = 22) Then
+                If (Not RawX = -1.7E+308 And Not RawY = -1.7E+308) AndAlso (Not U.Sun.Active = 0 And B = 22) AndAlso (RawX >= XRefMin And RawX <= XRefMax And RawY >= YRefMin And RawY <= YRefMax) Then
                     Dim XPos As Double = (RawX - XRefMin) / XBinWidth
                     Dim YPos As Double = (RawY - YRefMin) / YBinWidth
                     Dim XBin As Integer = CInt(Int(XPos))
@@ -56,6 +56,8 @@ Partial Module PlotRenderer3
                     ' row and column 0 of Counts are never used.
                     If XBin = 0 Then XBin = 1
                     If YBin = 0 Then YBin = 1
+                    If XBin > U.Sun.NumXBins Then XBin = U.Sun.NumXBins
+                    If YBin > U.Sun.NumYBins Then YBin = U.Sun.NumYBins
                     Counts(XBin, YBin) = Counts(XBin, YBin) + 1
                     If Counts(XBin, YBin) > MaxCount Then MaxCount = Counts(XBin, YBin)
                 End If
@@ -69,7 +71,7 @@ Partial Module PlotRenderer3
             ' is taken in Long so that large counts cannot overflow Integer.
             If MaxCount > U.Sun.MaxPetals Then
                 For Ip = 1 To MaxCount
-                    If CLng(Ip) * CLng(U.Sun.MaxPetals) > MaxCount Then
+                    If CLng(Ip) * CLng(U.Sun.MaxPetals) >= MaxCount Then
                         PointsPerPetal = Ip
                         Exit For
                     End If
