@@ -113,7 +113,7 @@ Partial Module PlotRenderer3
                                 ' by half the axis line width.
                                 Call AxisHelper.DrawLineSegment(1, dx1, dy1, dx1, iPlotYMin + iLineExt, Line, g)
                             Else
-                                Call AxisHelper.DrawLineSegment(1, dx1, iPlotXMax - iLineExt, dx1, iPlotYMin + iLineExt, Line, g)
+                                Call AxisHelper.DrawLineSegment(1, dx1, iPlotYMin + iLineExt, dx1, iPlotYMin + iLineExt, Line, g)
                             End If
                         End If
                     End If
