@@ -225,6 +225,8 @@ Partial Module PlotRenderer3
         ' The line is drawn at y 11 in a 26 by 24 bitmap, after the cap for lineType has been
         ' applied to the pen.
         canvas.DrawLine(linePen, 1, 11, lineEnd, 11)
+        canvas.Dispose()
+        linePen.Dispose()
         result = picture
     End Sub
     ''' <summary>
@@ -270,6 +272,8 @@ Partial Module PlotRenderer3
                 trim = 4
         End Select
         canvas.DrawLine(linePen, startX, lineY, endX - trim, lineY)
+        canvas.Dispose()
+        linePen.Dispose()
         result = picture
     End Sub
     ''' <summary>
@@ -334,6 +338,7 @@ Partial Module PlotRenderer3
         Dim canvas As Graphics = Graphics.FromImage(picture)
         canvas.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.AntiAlias
         canvas.DrawLine(linePen, 15, midY, button.Width - 30, midY)
+        canvas.Dispose()
         button.Image = picture
         linePen.Dispose()
     End Sub
@@ -349,6 +354,7 @@ Partial Module PlotRenderer3
         ' The right margin here is 20 pixels, not the 30 used for SplitButton, so the line ends
         ' closer to the right edge.
         canvas.DrawLine(linePen, 15, midY, button.Width - 20, midY)
+        canvas.Dispose()
         button.Image = picture
         linePen.Dispose()
     End Sub
@@ -363,6 +369,7 @@ Partial Module PlotRenderer3
         Dim canvas As Graphics = Graphics.FromImage(picture)
         canvas.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.AntiAlias
         canvas.DrawLine(linePen, 10, 10, 140, 10)
+        canvas.Dispose()
         result = picture
         linePen.Dispose()
     End Sub
