@@ -315,6 +315,8 @@ Partial Module PlotRenderer3
                 Rowlength = 2
         End Select
         TempGraphic.DrawLine(APen, Rowlength + PaintDouble, Midpoint, PaintLength, Midpoint)
+        TempGraphic.Dispose()
+        APen.Dispose()
 
         NewImage = TempBitmap
     End Sub
@@ -352,6 +354,8 @@ Partial Module PlotRenderer3
                 Rowlength = 2
         End Select
         TempGraphic.DrawLine(APen, Rowlength + LineSelect, 11, 17 + LineSelect, 11)
+        TempGraphic.Dispose()
+        APen.Dispose()
         NewImage = TempBitmap
     End Sub
 
