@@ -9,6 +9,7 @@ Namespace Reporting
         Public Structure GradientTextList
             Public BaseCount As Integer
             Public MaxSaturationIndex As Integer
+            Public MaxHueIndex As Integer
             Public PrimaryGradients() As String
             Public SecondaryGradients() As String
             Public SaturationRowCounts() As String

@@ -321,7 +321,7 @@ Partial Module PlotRenderer3
             For I = 1 To GlobalSettings.GradientList.MaxSaturationIndex
                 RenderColorBarImage(0, ButtonWidth, ButtonHeight, Color.LightGray, NumberParser2.ParseFill(GlobalSettings.GradientList.SaturationRowCounts(I)), .B(I + GlobalSettings.GradientList.BaseCount).Image)
             Next I
-            For I = 1 To GlobalSettings.GradientList.MaxSaturationIndex
+            For I = 1 To GlobalSettings.GradientList.MaxHueIndex
                 RenderColorBarImage(0, ButtonWidth, ButtonHeight, Color.LightGray, NumberParser2.ParseFill(GlobalSettings.GradientList.HueRowCounts(I)), .B(I + GlobalSettings.GradientList.BaseCount + GlobalSettings.GradientList.MaxSaturationIndex).Image)
             Next I
         End With
