@@ -276,7 +276,7 @@ Partial Module PlotRenderer3
         End With
 
 
-        For index = 0 To 41
+        For index = 0 To 40
 
             ' Preview numbers start at 0 while slots start at 1, so preview 0 is drawn into B(1).
             ' Each preview is drawn at the 30 by 24 cell size set above.
