@@ -310,7 +310,7 @@ Partial Module PlotRenderer3
                 End If
 
             Case Is = 2  ' First
-                If TempYesArray(0) = 0 Then
+                If TempYesArray(0) = 0 And Array.IndexOf(TempYesArray, 1) >= 0 Then
                     ' Each pass shifts every selected row up by one, so the gaps between them are
                     ' kept. The loop ends only once a selected row reaches row 0, so at least one
                     ' row must be selected.
@@ -339,7 +339,7 @@ Partial Module PlotRenderer3
                 End If
 
             Case Is = 3  ' Last
-                If TempYesArray(MaxIndx) = 0 Then
+                If TempYesArray(MaxIndx) = 0 And Array.IndexOf(TempYesArray, 1) >= 0 Then
                     ' This loop ends only once a selected row reaches the last row, so at least
                     ' one row must be selected.
                     Do While TempYesArray(MaxIndx) = 0
@@ -448,7 +448,7 @@ Partial Module PlotRenderer3
                 End If
 
             Case Is = 2  ' First
-                If TempYesArray(0) = 0 Then
+                If TempYesArray(0) = 0 And Array.IndexOf(TempYesArray, 1) >= 0 Then
                     Do While TempYesArray(0) = 0
                         For Indx = 1 To MaxIndx
                             If TempYesArray(Indx) = 1 Then
@@ -474,7 +474,7 @@ Partial Module PlotRenderer3
                 End If
 
             Case Is = 3  ' Last
-                If TempYesArray(MaxIndx) = 0 Then
+                If TempYesArray(MaxIndx) = 0 And Array.IndexOf(TempYesArray, 1) >= 0 Then
                     Do While TempYesArray(MaxIndx) = 0
                         For Indx = MaxIndx - 1 To 0 Step -1
                             If TempYesArray(Indx) = 1 Then
