@@ -121,7 +121,7 @@ Partial Friend NotInheritable Class PlotReport
         _tolerancePercent = SpecialFunctions.ToDouble2(_panelObjects(365).V(0))
 
         _rulerCount = 30
-        ReDim _settings.Betas(_rulerCount)
+        ReDim _settings.Betas(_rulerCount + 1)
         _pageHeight = 0 : _pageWidth = 3
 
         ' Parameter slots are read four panel objects at a time, starting at 3 and ending at 343,
@@ -408,7 +408,7 @@ Partial Friend NotInheritable Class PlotReport
 
         NonlinearSolver.RunConstrainedFit(_settings, _panel, _matrix, _yValues, _labels, _caption)
 
-        If Len(_settings.ErrorText) > 0 Then GoTo 100
+        If Len(_settings.Notes) > 0 Then _outputPrefix = _settings.Notes : GoTo 100
 
         ' Fit kind 0 takes the value at the best index directly. The other kinds run the further
         ' search iterations.
