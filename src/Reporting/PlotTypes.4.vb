@@ -109,7 +109,7 @@ Namespace Reporting
                     '
                     ' increment its count in the density matrix
                     '
-                    If (rX <> -1.7E+308 And rY <> -1.7E+308) AndAlso (PlotDef.SunFlower.Active <> 0 And jj = 22) Then
+                    If (rX <> -1.7E+308 And rY <> -1.7E+308) AndAlso (PlotDef.SunFlower.Active <> 0 And jj = 22) AndAlso rX >= xmin AndAlso rX <= xmax AndAlso rY >= ymin AndAlso rY <= ymax Then
                         ' Each point goes to the bin whose upper edge it reaches, so a value on a
                         ' boundary belongs to the lower bin. With xmin 0, xmax 10 and 5 bins,
                         ' xstep is 2: rX 3 gives ax 1.5 and bin 2, rX 4 gives ax 2 and also bin 2,
@@ -125,6 +125,8 @@ Namespace Reporting
                         ' start at 1.
                         If ix1 = 0 Then ix1 = 1
                         If iy1 = 0 Then iy1 = 1
+                        If ix1 > PlotDef.SunFlower.NumXBins Then ix1 = PlotDef.SunFlower.NumXBins
+                        If iy1 > PlotDef.SunFlower.NumYBins Then iy1 = PlotDef.SunFlower.NumYBins
 
                         QQQ(ix1, iy1) = QQQ(ix1, iy1) + 1
 
