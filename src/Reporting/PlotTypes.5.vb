@@ -80,6 +80,9 @@ Partial Module PlotTypes
                         ' 50, group 2 gives 23.75 plus noise. The noise is never rounded to an
                         ' integer.
                         .Y = Ymin + (0.95 / Group) * (.X) + PlotFormFactory.GenerateRandomValue(-10D, 10D, False)
+                        If (YIntsOnly <> 0) Then
+                            .Y = System.Math.Round(.Y)
+                        End If
 
                         'Added consideration for IntsOnly  Dec 31, 2011
                         'Added the following if statement blocks. 
