@@ -304,7 +304,6 @@ Partial Module PowerBoundaryTools
                 If i <= NoSpendStages Then
                     HiSpentPctCum(i) = 0
                 End If
-                HiSpentPctCum(i) = Alpha * HiSpentPctCum(i)
 
                 If i = 1 Then
                     gtz2(i) = HiSpentPctCum(1)
@@ -397,7 +396,6 @@ Partial Module PowerBoundaryTools
                 If i <= NoSpendStages Then
                     HiSpentPctCum(i) = 0
                 End If
-                HiSpentPctCum(i) = Alpha * HiSpentPctCum(i)
 
                 If i = 1 Then
                     gtz2(i) = HiSpentPctCum(1)
@@ -729,7 +727,6 @@ Partial Module PowerBoundaryTools
         Next k
 
         IntegrateTrapezoid(ContinueDens, NSteps(Stage - 1), StepWidth, ContinueArea)
-        ContinueArea = 0
         IntegrateTrapezoid(UpperDens, NSteps(Stage - 1), StepWidth, UpperArea)
         IntegrateTrapezoid(LowerDens, NSteps(Stage - 1), StepWidth, LowerArea)
         ContinueProb = ContinueArea
