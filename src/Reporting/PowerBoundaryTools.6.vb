@@ -289,9 +289,13 @@ Partial Friend Module PowerBoundaryTools
                         ' The flag is reset because the efficacy check above reuses it.
                         isSkippedStage = 0
                         ' Futility stages up to startStage do not use the entered values; their
-                        ' lower bound is set to -10.
+                        ' lower bound is set to -10, or to 10 when direction is not 1.
                         If startStage > 0 And stageNo <= startStage Then
-                            efficacyLooks(look).Del(deltaIndex).EffBndLow(stageNo) = -10.0
+                            If direction = 1 Then
+                                efficacyLooks(look).Del(deltaIndex).EffBndLow(stageNo) = -10.0
+                            Else
+                                efficacyLooks(look).Del(deltaIndex).EffBndLow(stageNo) = 10.0
+                            End If
                         Else
                             If futilityLooks(0).BE.NumSkipped > 0 Then
                                 For skipIdx = 1 To futilityLooks(0).BE.NumSkipped
@@ -316,9 +320,9 @@ Partial Friend Module PowerBoundaryTools
                                     Select Case efficacyLooks(0).AlternativeHypoHold
                                         Case 0
                                             If futilityLooks(0).BFH.ZsEntered(efficacyLooks(0).NumStages) < 0 Then
-                                                efficacyLooks(look).Del(deltaIndex).EffBndLow(stageNo) = -futilityLooks(0).BFH.ZsEntered(stageNo)
-                                            Else
                                                 efficacyLooks(look).Del(deltaIndex).EffBndLow(stageNo) = futilityLooks(0).BFH.ZsEntered(stageNo)
+                                            Else
+                                                efficacyLooks(look).Del(deltaIndex).EffBndLow(stageNo) = -futilityLooks(0).BFH.ZsEntered(stageNo)
                                             End If
                                         Case 1
                                             efficacyLooks(look).Del(deltaIndex).EffBndLow(stageNo) = futilityLooks(0).BFH.ZsEntered(stageNo)
