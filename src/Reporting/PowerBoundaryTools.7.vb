@@ -57,7 +57,7 @@ Namespace Reporting
                         If hklook(TestId).BE.NumSkipped > 0 Then
 
                             Flag_Skipped = 0
-                            For I1 = 1 To Look(TestId).BE.NumSkipped
+                            For I1 = 1 To hklook(TestId).BE.NumSkipped
                                 If Istage = hklook(TestId).BE.Skipped(I1) Then
                                     Flag_Skipped = 1
                                     Exit For
