@@ -139,6 +139,7 @@ Partial Module PowerBoundaryTools
             If boundaryGap > 0 Then
                 Do
                     drift = drift + stepSize
+                    iteration = iteration + 1
                     With panel
                         ' One note line is written per step. CSng shortens the drift for display
                         ' only, and the Double keeps full precision.
@@ -155,6 +156,7 @@ Partial Module PowerBoundaryTools
             Else
                 Do
                     drift = drift - stepSize
+                    iteration = iteration + 1
                     With panel
                         StyleMapper.AppendLine(.RichTextBox_Notes, StringTable.ReadString(1390102) & iteration & StringTable.ReadString(1390119) & CSng(drift))
                     End With
@@ -287,6 +289,7 @@ Partial Module PowerBoundaryTools
             If boundaryGap > 0 Then
                 Do
                     drift = drift + stepSize
+                    iteration = iteration + 1
                     With panel
                         StyleMapper.AppendLine(.RichTextBox_Notes, StringTable.ReadString(1390102) & iteration & StringTable.ReadString(1390119) & CSng(drift))
                     End With
@@ -301,6 +304,7 @@ Partial Module PowerBoundaryTools
             Else
                 Do
                     drift = drift - stepSize
+                    iteration = iteration + 1
                     With panel
                         StyleMapper.AppendLine(.RichTextBox_Notes, StringTable.ReadString(1390102) & iteration & StringTable.ReadString(1390119) & CSng(drift))
                     End With
