@@ -493,10 +493,13 @@ Namespace Reporting
                     ' acceptance probability under P1 and ActAlpha the acceptance probability
                     ' under P0.
                     For z = 0 To num
-                        ' The fifth statistic is passed as a literal, so it lands in a temporary.
-                        ' T(5).ZCalc is not refreshed by this call and keeps whatever it already
-                        ' held.
-                        ComputeZStatistics(z, prop.P0, prop.N, prop.T(1).ZCalc, prop.T(2).ZCalc, prop.T(3).ZCalc, prop.T(4).ZCalc, 0.0)
+                        ' The fifth statistic is written to T(5).ZCalc when a fifth test exists;
+                        ' otherwise it lands in a temporary.
+                        If (prop.NumTests >= 5) Then
+                            ComputeZStatistics(z, prop.P0, prop.N, prop.T(1).ZCalc, prop.T(2).ZCalc, prop.T(3).ZCalc, prop.T(4).ZCalc, prop.T(5).ZCalc)
+                        Else
+                            ComputeZStatistics(z, prop.P0, prop.N, prop.T(1).ZCalc, prop.T(2).ZCalc, prop.T(3).ZCalc, prop.T(4).ZCalc, 0.0)
+                        End If
                         ' lbeta and sbeta make each of the two binomial lookups happen at most
                         ' once per count. They happen only when at least one test accepts that
                         ' count, and the result is then shared by every accepting test.
