@@ -679,8 +679,8 @@ Namespace Reporting
                             IntervalCalculator.ComputeOddsRatioScore(Work)
                     End Select
                     p2 = Work.DY
-                    ' ParamFlag 0 compares magnitudes. Flag 1 compares the signed observed score
-                    ' against −p2, and any other flag against p2.
+                    ' ParamFlag 0 compares magnitudes. Flag 1 and any other flag compare the signed
+                    ' observed score against −p2, in opposite directions.
                     Select Case Work.T.ParamFlag
                         Case 0
                             If SpecialFunctions.CompareValues(Math.Abs(DY), -Math.Abs(p2)) <= 0 Then
@@ -691,7 +691,7 @@ Namespace Reporting
                                 PValue = PValue + DistributionFunctions.DoubleBinomialLikelihood(Work.T.ParamValue20, Work.T.ParamValue22, Work.T.ParamValue14, Work.T.ParamValue15, xp11, P1)
                             End If
                         Case Else
-                            If SpecialFunctions.CompareValues(DY, p2) <= 0 Then
+                            If SpecialFunctions.CompareValues(DY, -p2) <= 0 Then
                                 PValue = PValue + DistributionFunctions.DoubleBinomialLikelihood(Work.T.ParamValue20, Work.T.ParamValue22, Work.T.ParamValue14, Work.T.ParamValue15, xp11, P1)
                             End If
                     End Select
