@@ -128,8 +128,16 @@ Partial Module ProcDataHelpers
                         nMissing = nMissing + 1
                     End If
                 Next
-                numerator = varValue(mapFromIDToAr(2).VarNo)
-                saleValue = varValue(mapFromIDToAr(3).VarNo)
+                If (IsNumeric(varValue(mapFromIDToAr(2).VarNo))) Then
+                    numerator = varValue(mapFromIDToAr(2).VarNo)
+                Else
+                    numerator = 0.0
+                End If
+                If (IsNumeric(varValue(mapFromIDToAr(3).VarNo))) Then
+                    saleValue = varValue(mapFromIDToAr(3).VarNo)
+                Else
+                    saleValue = 0.0
+                End If
             Case Enums._RatioType.SumAppSumSale
                 If (hasGroupVar) Then
                     mapFromIDToAr(1).Row = row
@@ -153,7 +161,7 @@ Partial Module ProcDataHelpers
                         ' Only positive numeric values are summed. If none are found the total
                         ' stays 0, and the row is dropped as missing below.
                         varValue(primaryVars(k).VarNo) = GetSheetValue(primaryVars(k))
-                        If (IsNumeric(varValue(primaryVars(k).VarNo)) And varValue(primaryVars(k).VarNo) > 0) Then
+                        If (IsNumeric(varValue(primaryVars(k).VarNo)) AndAlso varValue(primaryVars(k).VarNo) > 0) Then
                             numerator = numerator + varValue(primaryVars(k).VarNo)
                         End If
                     End If
@@ -166,7 +174,7 @@ Partial Module ProcDataHelpers
                     secondaryVars(k).Row = row
                     If (secondaryVars(k).VarNo > 0) Then
                         varValue(secondaryVars(k).VarNo) = GetSheetValue(secondaryVars(k))
-                        If (IsNumeric(varValue(secondaryVars(k).VarNo)) And varValue(secondaryVars(k).VarNo) > 0) Then
+                        If (IsNumeric(varValue(secondaryVars(k).VarNo)) AndAlso varValue(secondaryVars(k).VarNo) > 0) Then
                             saleValue = saleValue + varValue(secondaryVars(k).VarNo)
                         End If
                     End If
@@ -185,7 +193,11 @@ Partial Module ProcDataHelpers
                         nMissing = nMissing + 1
                     End If
                 Next
-                numerator = varValue(mapFromIDToAr(2).VarNo)
+                If (IsNumeric(varValue(mapFromIDToAr(2).VarNo))) Then
+                    numerator = varValue(mapFromIDToAr(2).VarNo)
+                Else
+                    numerator = 0.0
+                End If
                 ' With no sale variable the ratio equals the numerator itself.
                 saleValue = 1.0
         End Select
