@@ -229,14 +229,21 @@ Partial Module KMPlotFileModule
                       d.AtRiskTable.Table.MarginInside(0) + d.AtRiskTable.EntryBufferL / 2)
             End If
             iy -= d.Meta.iExtend(0)
-            ' When the axis stack leaves less room than the table needs, the axis, its label and
-            ' both left titles move right by the same amount, so their spacing is kept.
+            ' When the axis stack leaves less room than the table needs, the axis, its label,
+            ' any outside left legend and both left titles move right by the same amount, so
+            ' their spacing is kept.
             If d.Meta.AxisLoc(0) < iy Then
                 ix = iy - d.Meta.AxisLoc(0)
                 d.Meta.AxisLoc(0) += ix
                 d.Meta.AxisLabelLoc(0) += ix
                 d.Meta.Title1(0) += ix
                 d.Meta.Title2(0) += ix
+                If d.Legend.ShowLegend <> 0 And d.Legend.Inside = 0 Then
+                    Select Case d.Legend.Position
+                        Case 6, 7, 8, 13, 15
+                            d.Legend.Left += ix
+                    End Select
+                End If
             End If
             ' Once the shift above has run, AxisLoc(0) is at least iy, so Left is at least
             ' PD.Margin(0) + Table.Margin(0). Example: AxisLoc(0) 120, iy 100, margins 10 and 5
