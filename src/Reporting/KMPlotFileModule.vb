@@ -156,8 +156,8 @@ Namespace Reporting
                             showSymbols = False
                         End If
                         ' PD.NumGroups is overwritten for every line. After the loop it holds the
-                        ' last line's count, and the rescaling loop, the legend and the
-                        ' group-heading choice below use that count for every line.
+                        ' last line's count, and the legend and the group-heading choice below use
+                        ' that count for every line.
                         plot.PD.NumGroups = inData.LineData(lineIndex).NumGroups
                         ' maxGroups only grows, so labels are copied up to the largest group count
                         ' seen so far, even for lines with fewer groups.
@@ -403,7 +403,7 @@ Namespace Reporting
                         xFactor = (highX - lowX) / (refMaxX - refMinX)
                         yFactor = (highY - lowY) / (refMaxY - refMinY)
                         For lineIndex = 1 To plot.MaxDataIndex
-                            For groupIndex = 1 To plot.PD.NumGroups
+                            For groupIndex = 1 To lineData(lineIndex).NumGroups
                                 With lineData(lineIndex).Groups(groupIndex)
                                     If .RefValue <> -1.7E+308 Then .RefValue = (.RefValue - refMinY) * yFactor + lowY
                                     For pointIndex = 1 To .NumDataPoints
