@@ -378,7 +378,7 @@ Module FitRoutines
                 If (V <> -1.7E+308 And W <> -1.7E+308 And V <> 0.0#) Then
                     If (W = 0.0#) Then
                         NumStep(I) = 0.0#
-                    ElseIf ((Math.Log(Math.Abs(W)) - Math.Log(Math.Abs(V))) <= 87.0#) Then
+                    ElseIf ((Math.Log(Math.Abs(W)) - Math.Log(Math.Abs(V))) <= 87.0#) AndAlso CLng(V) <> 0 Then
                         ' CLng rounds both operands to whole numbers, ties to even, before \
                         ' truncates: W = 7.5 and V = 2 give 8 \ 2 = 4.
                         NumStep(I) = CLng(W) \ CLng(V)
