@@ -295,6 +295,7 @@ Namespace Reporting
                     SheetFileHelpers.PasteTextToRange(AppHost.ActiveDataFactory.GetActiveForm().Sheet, _originalRange, _savedSheetText, True)
                 End If
             Else
+                AppHost.ActiveDataFactory.GetActiveForm()._autoRecalcFlag = False
                 Return False
             End If
             With _insertRange
@@ -308,6 +309,7 @@ Namespace Reporting
                         SheetFileHelpers.PasteTextToRange(AppHost.ActiveDataFactory.GetActiveForm().PreviewSheet, _previewRange, _savedPreviewText, True)
                     End If
                 Else
+                    AppHost.ActiveDataFactory.GetActiveForm()._autoRecalcFlag = False
                     Return False
                 End If
             End If
@@ -317,6 +319,7 @@ Namespace Reporting
                         SheetFileHelpers.PasteTextToRange(AppHost.ActiveDataFactory.GetActiveForm().PreviewSheet, _noteRange, _savedNoteText, True)
                     End If
                 Else
+                    AppHost.ActiveDataFactory.GetActiveForm()._autoRecalcFlag = False
                     Return False
                 End If
             End If
