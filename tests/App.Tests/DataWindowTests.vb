@@ -73,4 +73,26 @@ Public Class DataWindowTests
         Assert.True(rec.IsMissing)
     End Sub
 
+    ''' <summary>
+    ''' Two formula variables whose formulas were cleared: parsing the formulas again, as the window
+    ''' does once a deleted column asks for it, drops both entries.
+    ''' </summary>
+    <Fact>
+    Public Sub ClearedFormulasAreAllDroppedWhenTheFormulasAreParsedAgain()
+        Dim grd As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
+        GlobalSettings.ChartHeight = 5
+        GlobalSettings.ChartLeft = 10
+        grd.ResetWorkbook()
+        grd.GrdFrmLoadedFlag = True
+        For Each col As Integer In {2, 3}
+            Dim entry As New AppEnums.ColumnGroupInfo
+            entry.Index = col
+            ReDim entry.Children(0)
+            InputParser.AddEntry(entry)
+        Next
+        grd._columnSelection.ParsePending = True
+        InputParser.ProcessPendingUpdates()
+        Assert.Equal(0, grd._columnSelection.RowCount)
+    End Sub
+
 End Class
