@@ -656,7 +656,7 @@ L_100:
                     Case Enums._ProcDataInputType.DiffsPlot, Enums._ProcDataInputType.DiffsPlot1
 
                         'Special code for differences plot
-                        If iPass = 1 AndAlso ((MaximumReal > 0 And MinimumReal > 0) Or (MaximumReal < 0 And MinimumReal < 0)) Then .Y = (MaximumReal + MinimumReal) / 2
+                        If iPass = 1 AndAlso .Y <> -1.7E+308 AndAlso ((MaximumReal > 0 And MinimumReal > 0) Or (MaximumReal < 0 And MinimumReal < 0)) Then .Y = (MaximumReal + MinimumReal) / 2
                         If .ErrY.UserDelta <> -1.7E+308 Then .ErrY.UserDelta = (MaximumReal - MinimumReal) / 3
                         If .ErrY.UserLowerBound <> -1.7E+308 Then .ErrY.UserLowerBound = CType(.Y - ((MaximumReal - MinimumReal) / 3), Double)
                         If .ErrY.UserUpperBound <> -1.7E+308 Then .ErrY.UserUpperBound = CType(.Y + ((MaximumReal - MinimumReal) / 3), Double)
