@@ -110,6 +110,7 @@ Partial Module LegendDrawing
 								Case 0
 									If e.Legend.SLabUseActualSymSize = 1 Then ca.BorderWidth = ca.BorderWidth * (j.Font.Size / 12.0!)
 								Case 1
+									ca.Shape.Value = -4
 									ca.BorderWidth = 0
 							End Select
 						Case 3
