@@ -268,8 +268,10 @@ Partial Friend Module LegendLayout
                 Sym.BorderWidth = Sym.BorderWidth * (THTE.Font.Size / 8) 'we are going to slow this down by the ratio
               End If
             Case _LegendDisplaySymbols.Squares
+              Sym.Shape.Value = -4 'symbolType.Square
               Sym.BorderWidth = 0
             Case _LegendDisplaySymbols.LabelOnly
+              Sym.Shape.Value = -1
               Sym.BorderWidth = 0
           End Select
 
