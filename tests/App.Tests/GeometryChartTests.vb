@@ -76,4 +76,16 @@ Public Class GeometryChartTests
         Assert.Equal(655, pie.Meta.AxisLoc(1))
     End Sub
 
+    <Fact>
+    Public Sub MosaicRegionNarrowerThanTwoGapsStaysInOrderInsideItsEnds()
+        ' The mosaic plot splits each region (MosaicPlotting) with LegendDrawing.ComputeSpacedRange,
+        ' taking the gap off both sides. A region 15 wide (100 to 115) with a gap of 10 has too
+        ' little room: the gap is lowered in steps of 1 to 7, below half the length, leaving 107 to
+        ' 108 around the centre 107.5.
+        Dim newMin, newMax As Integer
+        LegendDrawing.ComputeSpacedRange(15, 100, 115, 2, 10D, newMin, newMax)
+        Assert.Equal(107, newMin)
+        Assert.Equal(108, newMax)
+    End Sub
+
 End Class
