@@ -66,6 +66,27 @@ Public Class PlotSettingsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ShownSymbolReferenceCountsTowardTheLegendsLinePart()
+        ' One extra symbol group, its reference switched on at (3, 4) and shown in the legend, and
+        ' no extra lines: the scatter, BA, dose-response and probability plots count the line
+        ' part's entries (CountVisibleLines, then ValidateSymbolRefs) and lay it out only for a
+        ' count above 0.
+        Dim symbols As New LegendStructures.SymbolGroupsStructure
+        ReDim symbols.Ref(1)
+        symbols.Ref(1).Active = 1
+        symbols.Ref(1).LocationX = "3"
+        symbols.Ref(1).LocationY = "4"
+        Dim legend As New LegendStructures.LegendType
+        legend.NumSLab = 1
+        ReDim legend.SymbolLabels(1)
+        legend.SymbolLabels(1).Show = 1
+        Dim count As Integer = 0
+        LegendLayout.ValidateSymbolRefs(count, legend, symbols)
+        Assert.Equal(1, count)
+        Assert.Equal(1, symbols.Ref(1).Valid)
+    End Sub
+
     ''' <summary>The entries a list shows, top to bottom.</summary>
     Private Shared Function Listed(ByVal list As Windows.Forms.CheckedListBox) As String()
         Dim shown(list.Items.Count - 1) As String
