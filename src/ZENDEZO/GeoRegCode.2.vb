@@ -206,7 +206,7 @@ Partial Public NotInheritable Class GeoRegCode
 		End If
 		Call ProcDataHelpers.ResetVariable(GeoRegSum.Mdl.Vars(GeoRegSum.YPos))
 		For J = 1 To GeoRegSum.NumCXVars
-			Call ProcDataHelpers.ResetVariable(GeoRegSum.Mdl.Vars(GeoRegSum.NumNXVars + J + GeoRegSum.Mdl.Intercept))
+			Call ProcDataHelpers.ResetVariable(GeoRegSum.Mdl.Vars(GeoRegSum.NumNXVars + J))
 		Next J
 		ReDim GeoRegSum.Mdl.VLab(GeoRegSum.NumVars)
 		GeoRegSum.Mdl.VLab(0) = "YES"
