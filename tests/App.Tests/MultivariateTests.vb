@@ -134,4 +134,21 @@ Public Class MultivariateTests
         Assert.DoesNotContain("(P)", report)
     End Sub
 
+    <Fact>
+    Public Sub SingularValuesKeepAColumnWhoseLeadingEntryIsZero()
+        ' The decomposition the correspondence analysis (procedure 45) takes of its scaled table.
+        ' [[0, 1], [1, 0]] swaps the axes, so both its singular values are 1. Its first entry is
+        ' 0, where the reflection still needs a sign: a sign of 0 loses the value.
+        Dim source(2, 2), leftVectors(2, 2), rightVectors(2, 2), values(2) As Double
+        Dim status As Integer
+        source(1, 2) = 1.0
+        source(2, 1) = 1.0
+
+        MatrixRoutines.DecomposeSvd(source, 2, 2, leftVectors, values, rightVectors, 0.0, status)
+
+        Assert.Equal(0, status)
+        Assert.Equal(1.0, values(1), 10)
+        Assert.Equal(1.0, values(2), 10)
+    End Sub
+
 End Class
