@@ -223,6 +223,7 @@ Namespace ZENDEZO
         ' reported model.
         FitNewtonRaphson(SSm, CurrentModel, ObservationRows, ReportPanel)
         SM = CType(CurrentModel.Clone, GeoSubModelType)
+        SM.LLBest = LLMax
         SSm.Iterations = SM.Iterations
         SSm.LogLike = SM.LogLike
         If SSm.LogLike0 < SSm.LogLikeMax Then
