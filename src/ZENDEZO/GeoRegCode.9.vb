@@ -172,7 +172,11 @@ Partial Public NotInheritable Class GeoRegCode
             ReportCells(2) = ListSamples.FormatNumberValue(StepSummaries(pointer).LogLike, FormatStrings(6))
             r2Counter = -1.7E+308
             If d.Mdl.Intercept = 1 Then
-                r2Counter = (StepSummaries(pointer).LogLike - d.LogLike0) / (d.LogLikeMax - d.LogLike0)
+                If d.LogLikeMax > d.LogLike0 Then
+                    r2Counter = (StepSummaries(pointer).LogLike - d.LogLike0) / (d.LogLikeMax - d.LogLike0)
+                Else
+                    r2Counter = 0.0#
+                End If
             End If
             ReportCells(3) = ListSamples.FormatNumberValue(r2Counter, FormatStrings(13))
             If pointer >= minStep Then
