@@ -242,7 +242,7 @@ Partial Public NotInheritable Class GeoRegCode
 
         ' This is the null-model Poisson log-likelihood with one common rate MuBar: the weighted
         ' sum of y*ln(t*MuBar) - t*MuBar - ln(y!), expanded into the running totals.
-        Sum.LogLike0 = Sum.SumYLnT + Math.Log(Math.Abs(Sum.MuBar)) * Sum.SumY - Sum.MuBar * Sum.SumT - Sum.SumLogGammaY1
+        Sum.LogLike0 = Sum.SumYLnT + If(Sum.SumY <> 0, Math.Log(Math.Abs(Sum.MuBar)) * Sum.SumY, 0) - Sum.MuBar * Sum.SumT - Sum.SumLogGammaY1
         ' This is the saturated log-likelihood, where each fitted mean equals its own y, so the
         ' ln(t) terms cancel and only y*ln(y) - y - ln(y!) is left.
         Sum.LogLikeMax = Sum.SumYLnY - Sum.SumY - Sum.SumLogGammaY1
