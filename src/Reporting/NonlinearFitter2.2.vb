@@ -466,10 +466,9 @@ ByRef panelForm As ZENDEZO.PanelFrm)
             ReDim points2(obsSettings.NumRows)
             pointCount2 = 0
             For row2 = 1 To Fit.FPT.NumObs
-                ' The filter uses the same two vectors as the plot above, not the values drawn
-                ' here. A row with missing fitted data is dropped even when its x and y are
-                ' present.
-                If SpareVector2(row2) <> -1.7E+308 Then
+                ' The filter uses the residual of the plot above, not the y drawn here. A row
+                ' with missing fitted data is dropped even when its x and y are present.
+                If ObsXValues(row2) <> -1.7E+308 Then
                     If ObsWeights(row2) <> -1.7E+308 Then
                         pointCount2 = pointCount2 + 1
                         points2(pointCount2).X = ObsXValues(row2)
