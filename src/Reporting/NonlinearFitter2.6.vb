@@ -26,6 +26,7 @@ Namespace Reporting
             ComputeEstimate()
             If RowWeights(ObsLoopIndex) = -1.7E+308 Or SpareValue15 = -1.7E+308 Then
                 LastObsValue = -1.7E+308
+                SpareValue9 = -1.7E+308
                 ObsWeights(ObsLoopIndex) = -1.7E+308
                 ObsValues(ObsLoopIndex) = -1.7E+308
             Else
@@ -130,9 +131,6 @@ Namespace Reporting
                 SpareValue8 = FitRoutines.BackTransformY(Fit.FPT.XTransNo, ObsXValues(SpareInt40))
                 ' The bias correction is applied only when _rowCount is not zero, both to the fit
                 ' and to both limits.
-                If _rowCount <> 0 Then
-                    SpareValue15 = FitRoutines.ApplyBiasTransform(Fit.FPT.YTransNo, SpareValue15, Fit.FPT.Sgm2, Fit.FPT.LogSgm2)
-                End If
                 If SpareValue15 <> -1.7E+308 Then
                     ' The limits are set on the transformed scale, then each is back-transformed
                     ' on its own.
@@ -143,6 +141,7 @@ Namespace Reporting
                     InitialLambda = FitRoutines.BackTransformY(Fit.FPT.YTransNo, InitialLambda)
                     SpareValue2 = FitRoutines.BackTransformY(Fit.FPT.YTransNo, SpareValue2)
                     If _rowCount <> 0 Then
+                        SpareValue15 = FitRoutines.ApplyBiasTransform(Fit.FPT.YTransNo, SpareValue15, Fit.FPT.Sgm2, Fit.FPT.LogSgm2)
                         InitialLambda = FitRoutines.ApplyBiasTransform(Fit.FPT.YTransNo, InitialLambda, Fit.FPT.Sgm2, Fit.FPT.LogSgm2)
                         SpareValue2 = FitRoutines.ApplyBiasTransform(Fit.FPT.YTransNo, SpareValue2, Fit.FPT.Sgm2, Fit.FPT.LogSgm2)
                     End If
@@ -205,6 +204,8 @@ Namespace Reporting
         End Sub
         Private Sub ComputeGradients()
             If Fit.FPT.NumParms > 0 Then
+                GuardedEvaluate()
+                SpareValue10 = SpareValue15
                 For SpareInt45 = 1 To Fit.FPT.NumParms
                     Fit.FPT.Gradient(SpareInt45) = 0.0#
                     ' Parameters with FixedBound = 0 keep a zero gradient and add nothing to the
