@@ -56,6 +56,27 @@ Public Class ProcedureTests
     End Sub
 
     <Fact>
+    Public Sub SquaredRanksVarianceTestPassesOverAnEmptyGroup()
+        ' Groups 1, 2, 3, 4 and 2, 4, 6, 8 with an empty group between them, groups of at most
+        ' 500 values as the options window allows. The deviations from the group means, .5 .5 1.5
+        ' 1.5 and 1 1 3 3, rank 1.5, 3.5, 5.5 and 7.5 in pairs, so the squared ranks sum to 65 and
+        ' 137 of 202, with fourth powers 8468.5: T = (65^2/4 + 137^2/4 - 8 * 25.25^2) / ((8468.5 -
+        ' 8 * 25.25^2) / 7) = 648 / 481.142857 = 1.346793 on 2 df, probability Exp(-T/2) = 0.510.
+        GlobalSettings.MaximumRowHeight = 500
+        Dim data(3, 4) As Double
+        Dim counts() As Integer = {0, 4, 0, 4}
+        For i As Integer = 1 To 4
+            data(1, i) = i
+            data(3, i) = 2 * i
+        Next
+        Dim result As GroupSequentialModule.EqualVarianceType
+        result.Alpha = 0.05
+        MultiGroupAnalysis.EqualVarianceTest(3, data, counts, result)
+        Assert.Equal(1.346793, result.FRatio, 6)
+        Assert.Equal(0.51, result.FProb, 3)
+    End Sub
+
+    <Fact>
     Public Sub TwoSampleNonInferiorityTestShiftsTheDifferenceByTheMargin()
         ' The groups of TwoSampleTTestPanel: difference 6 - 3 = 3, standard error 1 on 8 df. A
         ' margin of 4 puts the bound at -4, so t = (3 + 4) / 1 = 7 and P(T8 > 7) = 5.6319275E-05.
