@@ -137,4 +137,37 @@ Public Class SurvivalDesignTests
         Assert.Contains(probability, report)
     End Sub
 
+    ''' <summary>
+    ''' The simulated designs draw each subject's entry from the accrual law (PlotFrameLayout.
+    ''' ComputeExpectedDuration) whose rate SolveDecayRate finds from the percent of the accrual at
+    ''' which half the subjects have entered.
+    ''' </summary>
+    <Fact>
+    Public Sub SimulatedEntriesReachHalfTheSubjectsAtTheGivenPercentOfTheAccrual()
+        ' Half the subjects by 25 % of an accrual of 12 months: half the entries fall before month
+        ' 3, and all of them within the 12 months.
+        TextBuilder.SetSeed(1)
+        Dim early As Integer = 0
+        For draw As Integer = 1 To 2000
+            Dim entry As Double = PlotFrameLayout.ComputeExpectedDuration(0, 25, 0, 12)
+            Assert.InRange(entry, 0.0, 12.0)
+            If entry < 3 Then early += 1
+        Next
+        Assert.InRange(early / 2000, 0.46, 0.54)
+    End Sub
+
+    ''' <summary>
+    ''' A simulated look at which one group has nobody yet (PlotFrameLayout.
+    ''' ComputeWeightedRiskStatistic, as GSTwoSurv calls it) gives no statistic, which the
+    ''' simulation counts as a failed evaluation.
+    ''' </summary>
+    <Fact>
+    Public Sub SimulatedLookWithAnEmptyGroupGivesNoStatistic()
+        ' Cutoff at 0.5 of month 4, month 2: group 1's subject enters at 0 and has its event at 1; group 2's
+        ' enters at 3, after the cutoff.
+        Dim events1, events2 As Double
+        Dim z As Double = CDbl(PlotFrameLayout.ComputeWeightedRiskStatistic(1, 1, {0.0, 0.0}, {0.0, 3.0}, {0.0, 1.0}, {0.0, 5.0}, {0.0, 1.0}, {0.0, 1.0}, 1, {0.0, 0.5}, 4.0, events1, events2))
+        Assert.Equal(-1.7E+308, z)
+    End Sub
+
 End Class
