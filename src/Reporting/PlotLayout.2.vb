@@ -854,7 +854,7 @@ Partial Module PlotLayout
                         iErr = 0
                         With Fits.Runs(BA.MedSmooth.ID).Entries(k)
                             .LineCount = Expanded.Runs(0).Entries(k).LineCount
-                            CurveFitting.SmoothSeries(Fits.Runs(0).Entries(k).LineCount, BA.MedSmooth.Option1, Expanded.Runs(0).Entries(k).LineBaselines, Expanded.Runs(0).Entries(k).GlyphAdvances, .LineBaselines, .GlyphAdvances, iErr)
+                            CurveFitting.SmoothSeries(Expanded.Runs(0).Entries(k).LineCount, BA.MedSmooth.Option1, Expanded.Runs(0).Entries(k).LineBaselines, Expanded.Runs(0).Entries(k).GlyphAdvances, .LineBaselines, .GlyphAdvances, iErr)
                             If iErr <> 0 Then .LineCount = 0
                             PlotFormFactory.AccumulateSeriesRange(.LineCount, .GlyphAdvances, BA.Axis(0).Scale, BA.Axis(0).LogBaseId, YMin, YMax)
                         End With
@@ -1103,7 +1103,7 @@ Partial Module PlotLayout
                     LegendLayout.UpdateGroupLegendVisibility(NGroup, showLines, BA.Legend)
                 Else
                     For k = 1 To NGroup
-                        BA.Legend.GroupLabels(k).ShowGroup = Fits.Runs(0).Entries(k).LineCount > 0
+                        BA.Legend.GroupLabels(k).ShowGroup = Fits.Runs(0).Entries(If(BA.CombineGroups, 1, k)).LineCount > 0
                     Next k
                     LegendLayout.UpdateGroupLegendVisibility(1, showLines, BA.Legend)
                 End If
@@ -1443,7 +1443,7 @@ Partial Module PlotLayout
                             If BA.ResidLine.Active Then
                                 For k = 1 To BA.PD.NumGroupsCalc
                                     With Fits.Runs(0).Entries(k)
-                                        For r1 = 1 To .LineCount
+                                        For r1 = 1 To Fits.Runs(BA.ResidLine.ID).Entries(k).LineCount
                                             ' Residual segments use each row's actual group
                                             ' format. They run from the point to the fitted value
                                             ' at the same X.
@@ -1853,7 +1853,7 @@ Partial Module PlotLayout
                                             ' the first LF0 entries are passed on.
                                             ReDim Px1(yE), Py1(yE)
                                             For yL = 1 To Fits.Runs(BA.ConnLine.ID).Entries(iA).LineCount
-                                                If Fits.Runs(BA.ConnLine.ID).Entries(iA).LineEnds(yL) = bF Then       ' make a separate line for each subject
+                                                If Fits.Runs(BA.ConnLine.ID).Entries(iA).LineEnds(yL) = SubjList(bF) Then       ' make a separate line for each subject
                                                     LF0 += 1
                                                     Px1(LF0) = Fits.Runs(BA.ConnLine.ID).Entries(iA).LineBaselines(yL)
                                                     Py1(LF0) = Fits.Runs(BA.ConnLine.ID).Entries(iA).GlyphAdvances(yL)
@@ -1883,7 +1883,7 @@ Partial Module PlotLayout
                                             yE = Fits.Runs(BA.ConnLine.ID).Entries(iA).LineCount
                                             ReDim LFillXY(yE), LFillXY2(yE)
                                             For yL = 1 To Fits.Runs(BA.ConnLine.ID).Entries(iA).LineCount
-                                                If Fits.Runs(BA.ConnLine.ID).Entries(iA).LineEnds(yL) = bF Then
+                                                If Fits.Runs(BA.ConnLine.ID).Entries(iA).LineEnds(yL) = SubjList(bF) Then
                                                     LF0 += 1
                                                     LFillXY(LF0) = Fits.Runs(BA.ConnLine.ID).Entries(iA).LineBaselines(yL)
                                                     LFillXY2(LF0) = Fits.Runs(BA.ConnLine.ID).Entries(iA).GlyphAdvances(yL)
