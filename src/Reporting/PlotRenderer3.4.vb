@@ -201,7 +201,7 @@ Partial Module PlotRenderer3
             .SeparatorHeight = 0
             .BorderWidth = 1
             .CustomButtonShow = False
-            For I = 0 To 41
+            For I = 0 To 40
                 Call CreateSizedSeparatorImage(I, Nothing, DD.ButtonWidth, DD.ButtonHeight, .DDWT.B(I + 1).Image)
             Next I
         End With
