@@ -103,11 +103,11 @@ Namespace Reporting
 
 				' regulate number of petals...
 				If iMaxInCell > Sc.Sun.MaxPetals Then
-					' Finds the smallest j with j * MaxPetals > iMaxInCell, and each petal then
+					' Finds the smallest j with j * MaxPetals >= iMaxInCell, and each petal then
 					' stands for j points. With a busiest cell of 25 and MaxPetals 10, j is 3, and
 					' that cell draws 9 petals. CLng keeps the product from overflowing Integer.
 					For j = 1 To iMaxInCell + 1
-						If CLng(j) * Sc.Sun.MaxPetals > iMaxInCell Then
+						If CLng(j) * Sc.Sun.MaxPetals >= iMaxInCell Then
 							NumberOfPetals = j
 							Exit For
 						End If
