@@ -1025,7 +1025,7 @@ Namespace Reporting
                             With Curves.Runs(PL.MedSmooth.ID).Entries(Grp)
                                 .LineCount = Expanded.Runs(0).Entries(Grp).LineCount
 
-                                CurveFitting.SmoothSeries(Curves.Runs(0).Entries(Grp).LineCount, PL.MedSmooth.Option1,
+                                CurveFitting.SmoothSeries(Expanded.Runs(0).Entries(Grp).LineCount, PL.MedSmooth.Option1,
                                                           Expanded.Runs(0).Entries(Grp).LineBaselines, Expanded.Runs(0).Entries(Grp).GlyphAdvances,
                                                           .LineBaselines, .GlyphAdvances, ErrFlag)
 

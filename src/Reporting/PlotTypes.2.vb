@@ -692,7 +692,7 @@ Namespace Reporting
                             errFlag = 0
                             With curves.Runs(plot.MedSmooth.ID).Entries(k)
                                 .LineCount = smoothCurves.Runs(0).Entries(k).LineCount
-                                CurveFitting.SmoothSeries(curves.Runs(0).Entries(k).LineCount, plot.MedSmooth.Option1, smoothCurves.Runs(0).Entries(k).LineBaselines, smoothCurves.Runs(0).Entries(k).GlyphAdvances, .LineBaselines, .GlyphAdvances, errFlag)
+                                CurveFitting.SmoothSeries(smoothCurves.Runs(0).Entries(k).LineCount, plot.MedSmooth.Option1, smoothCurves.Runs(0).Entries(k).LineBaselines, smoothCurves.Runs(0).Entries(k).GlyphAdvances, .LineBaselines, .GlyphAdvances, errFlag)
                                 If errFlag <> 0 Then .LineCount = 0
                                 PlotFormFactory.AccumulateSeriesRange(.LineCount, .GlyphAdvances, plot.Axis(0).Scale, plot.Axis(0).LogBaseId, yMin, yMax)
                             End With
