@@ -1090,7 +1090,7 @@ Namespace Reporting
                                 For k As Integer = 1 To plot.PlotData.NumGroups
                                     lineFormat = AxisHelper.ResolveLineFormat(k, plot.DemingResidLine.Line, plot.Symbols)
                                     With curves.Runs(0).Entries(k)
-                                        For j As Integer = 1 To .LineCount
+                                        For j As Integer = 1 To curves.Runs(plot.DemingResidLine.ID).Entries(k).LineCount
                                             AxisHelper.DrawQuadraticCurve(.LineBaselines(j), .LineBaselines(j), .GlyphAdvances(j), curves.Runs(plot.DemingResidLine.ID).Entries(k).GlyphAdvances(j), lineFormat, plot.Meta, gr)
                                         Next
                                     End With
