@@ -421,6 +421,31 @@ Public Class PlotWindowTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The 3D surface window's paint-order list with no row selected: Move to first and Move to last
+    ''' (PlotRenderer3.ShiftSelectedItems) return and leave the order as it was.
+    ''' </summary>
+    <Fact>
+    Public Sub PaintOrderMovesWithNoRowSelectedLeaveTheOrder()
+        ProcedureRun.SetPlotDefaults()
+        Dim surface As New ZENDEZO.SurfacePlot3DFrm
+        Try
+            ShownPastItsLoad(surface)
+            ' The list as the window's Load fills it beyond the hidden-store wall, with no row selected.
+            If surface.SurfacePlot.PaintListBoxOrder Is Nothing Then surface.SurfacePlot.PaintListBoxOrder = New Integer() {0}
+            GetType(ZENDEZO.SurfacePlot3DFrm).GetMethod("FillPaintListBox", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(surface, New Object() {-1})
+            SetLoaded(surface, "_eventsEnabled")
+            Dim order() As Integer = CType(surface.SurfacePlot.PaintListBoxOrder.Clone(), Integer())
+            Dim click As MethodInfo = GetType(ZENDEZO.SurfacePlot3DFrm).GetMethod("HistoryClick", BindingFlags.Instance Or BindingFlags.NonPublic)
+            click.Invoke(surface, New Object() {surface.Button082, EventArgs.Empty})
+            click.Invoke(surface, New Object() {surface.Button07, EventArgs.Empty})
+            Assert.Equal(49, surface.ListBox01.Items.Count)
+            Assert.Equal(order, surface.SurfacePlot.PaintListBoxOrder)
+        Finally
+            surface.Dispose()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub CancelInteractiveBoxIsKeptForTheProcedurePanel()
         Dim printing As Boolean = GlobalSettings.IsPrinting
