@@ -191,7 +191,7 @@ Namespace Reporting
                             ' Looks up to SpentLook and skipped looks get the unreachable lower
                             ' bound, so they cannot stop the trial.
                             If SpentLook > 0 And ISeq <= SpentLook Then
-                                Look(TestId).Del(i).EffBndLow(ISeq) = -10
+                                If TestDirection = 1 Then Look(TestId).Del(i).EffBndLow(ISeq) = -10 Else Look(TestId).Del(i).EffBndLow(ISeq) = 10
                             Else
                                 If hklook(0).BE.NumSkipped > 0 Then
 
@@ -224,9 +224,9 @@ Namespace Reporting
                                         Select Case Look(0).AlternativeHypoHold
                                             Case 0
                                                 If hklook(0).BFH.ZsEntered(Look(0).NumStages) < 0 Then
-                                                    Look(TestId).Del(i).EffBndLow(ISeq) = -hklook(0).BFH.ZsEntered(ISeq)
-                                                Else
                                                     Look(TestId).Del(i).EffBndLow(ISeq) = hklook(0).BFH.ZsEntered(ISeq)
+                                                Else
+                                                    Look(TestId).Del(i).EffBndLow(ISeq) = -hklook(0).BFH.ZsEntered(ISeq)
                                                 End If
                                             Case 1
                                                 Look(TestId).Del(i).EffBndLow(ISeq) = hklook(0).BFH.ZsEntered(ISeq)
