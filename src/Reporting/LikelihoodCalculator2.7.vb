@@ -119,7 +119,7 @@ Partial Friend NotInheritable Class LikelihoodCalculator2
             _rowValues2(4) = ListSamples.FormatNumberValue(Entries(_rowIndex).Rho, _formatCodes(2))
             ' This section shows Gamma and Center without the Root adjustment that the other
             ' section applies.
-            _rowValues2(5) = ListSamples.FormatNumberValue(Entries(_rowIndex).Gamma * _context.Sensitivity, _formatCodes(10))
+            If Entries(_rowIndex).Gamma <> -1.7E+308 Then _rowValues2(5) = ListSamples.FormatNumberValue(Entries(_rowIndex).Gamma * _context.Sensitivity, _formatCodes(10))
             _rowValues2(6) = ListSamples.FormatNumberValue(Entries(_rowIndex).Center, _formatCodes(10))
             _rowValues2(7) = ListSamples.FormatNumberValue(Entries(_rowIndex).Kappa, _formatCodes(8))
 
