@@ -13,7 +13,7 @@ Partial Friend NotInheritable Class FitReport
         If fit.Dbl = 2 Then
             CoefStr = CStr(CSng(fit.FPT.Beta(1)))
         Else
-            CoefStr = CStr(1.0!)
+            CoefStr = CStr(fit.FPT.Beta(1))
         End If
         InnerTempStr = "" 'set inner model to null
         ' Beta(1) is the leading coefficient, so the first written term uses Beta(2). NumPeri only
