@@ -177,7 +177,7 @@ Namespace ZENDEZO
                                     If Xsv > 0.0 And c1 > 0.0 Then
                                         SubModel.Grad(0) = SubModel.Grad(0) + Obs(I1).Target * (PX + (Obs(I1).Margin - Obs(I1).Upper) / (Xsv * c1))
                                     End If
-                                    H1X = PX * PX + Obs(I1).Upper * Inv_X / c1
+                                    H1X = PX * PX
                                     If c1 > 0.0 Then H1X = H1X + Obs(I1).Upper * Inv_X / c1
                                     SubModel.Hess(0, 0) = SubModel.Hess(0, 0) + Obs(I1).Target * H1X
                                 Else
