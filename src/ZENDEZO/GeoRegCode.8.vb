@@ -103,7 +103,7 @@ Partial Public NotInheritable Class GeoRegCode
                 ReportCells(1) = Reporting.StringTable.ReadString(1114185)
                 ReportCells(2) = TermDf
                 interceptChi = -1.7E+308
-                If summary.LogLikeMax <> -1.7E+308 And summary.LogLike <> -1.7E+308 Then interceptChi = 2 * (summary.LogLikeMax - summary.LogLike0)
+                If summary.LogLikeMax <> -1.7E+308 And summary.LogLike0 <> -1.7E+308 Then interceptChi = 2 * (summary.LogLikeMax - summary.LogLike0)
                 ReportCells(3) = Reporting.ListSamples.FormatNumberValue(interceptChi, FormatStrings(10))
             Else
                 If f = summary.Mdl.NumTerms + 1 Then
