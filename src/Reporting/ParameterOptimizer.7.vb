@@ -174,6 +174,8 @@ Namespace Reporting
 
         Private Sub ComputePredictionError()
             If _plotParams.NumParms > 0 Then
+                ComputeSlopeEstimate()
+                _weightedSS = _sigmaSquared
                 For _loopCounterC = 1 To _plotParams.NumParms
                     _workVector(_loopCounterC) = 0.0
                     If _weightVector(_loopCounterC) <> 0.0 Then
