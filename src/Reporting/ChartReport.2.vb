@@ -450,7 +450,7 @@ Namespace Reporting
 
             NonlinearSolver.RunConstrainedFit(Data, OwnerPanel, Matrix, SecondaryValues, Labels, LabelPrefix)
 
-            If Len(Data.ErrorString) > 0 Then GoTo L4
+            If Len(Data.Notes) > 0 Then SourceName = Data.Notes : GoTo L4
 
             ' Criterion 0 takes its best value straight from the fit. Every other criterion runs
             ' the search iterations.
