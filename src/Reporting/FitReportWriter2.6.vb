@@ -6,7 +6,7 @@ Partial Friend NotInheritable Class FitReportWriter2
 		Dim SimLab As String, LabTemp As String, FirstRead As Integer
 		Dim ScaleOut As String, TermLab As String
 
-		If FitType.Dbl = 2 Then ScaleOut = CStr(CSng(FitType.FPT.Beta(1))) Else ScaleOut = "1"
+		If FitType.Dbl = 2 Then ScaleOut = CStr(CSng(FitType.FPT.Beta(1))) Else ScaleOut = CStr(FitType.FPT.Beta(1))
 
 		SimLab = "g0(x) = "
 		FirstRead = 1
