@@ -422,12 +422,6 @@ Partial Module LegendDrawing
 
 						textTop = CInt(rowTop + Math.Abs(rowHeight - textHeight) / 2)
 
-						If textHeight < rowHeight Then
-							Dim rowGap As Single
-							rowGap = Math.Abs(rowHeight - textHeight)
-							textTop = CInt(rowTop + rowGap * 0.5)
-						End If
-
 						Call PlotFormFactory.DrawTextLine(textLine, textWidth, entryHeight, CInt(textLeft), textTop, 1, gr)
 				End Select
 
