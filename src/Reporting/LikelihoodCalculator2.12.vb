@@ -45,7 +45,7 @@ Partial Friend NotInheritable Class LikelihoodCalculator2
         ' needs both a header and a value in every row.
         Call AutoReportModule.AppendValues(StringTable.ReadString(583595), 0, _subModel.NumActiveXs, Padding, _context.Skew - _subModel.NumActiveXs, 0, ListSamples.FormatNumberValue(_context.Power, _formatCodes(6)), Padding, ListSamples.FormatNumberValue(_powerTarget, _formatCodes(6)), Padding, ListSamples.FormatNumberValue(_powerTarget + 2 * _subModel.NumActiveXs, _formatCodes(6)), Padding, ListSamples.FormatNumberValue(Ratio, _formatCodes(13)), Padding, Report, "", 0)
 
-        Call AutoReportModule.AppendValues(StringTable.ReadString(83279), 0, _context.Skew, Padding, _context.Skew - _context.Skew, 0, ListSamples.FormatNumberValue(_context.Cv, _formatCodes(6)), Padding, ListSamples.FormatNumberValue(_effectSize, _formatCodes(6)), Padding, ListSamples.FormatNumberValue(_effectSize + 2 * _context.Skew, _formatCodes(6)), Padding, ListSamples.FormatNumberValue(_scale, _formatCodes(13)), Padding, Report, "", 0)
+        Call AutoReportModule.AppendValues(StringTable.ReadString(83279), 0, _context.Skew, Padding, 0.0#, 0, ListSamples.FormatNumberValue(_context.Cv, _formatCodes(6)), Padding, ListSamples.FormatNumberValue(_effectSize, _formatCodes(6)), Padding, ListSamples.FormatNumberValue(_effectSize + 2 * _context.Skew, _formatCodes(6)), Padding, ListSamples.FormatNumberValue(_scale, _formatCodes(13)), Padding, Report, "", 0)
 
         Call AutoReportModule.ApplyKeepTogetherLayout(Report, MatrixPrintHelpers.Defaults.Center, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1, 0.25, 0.5, 1, 0.5, 0.5, 0.5, 0.5, 0.25, 0.25, 0.25, 0.5, 0.5)
 
