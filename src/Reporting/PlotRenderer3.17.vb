@@ -106,7 +106,7 @@ Namespace Reporting
 					' Finds the smallest j with j * MaxPetals >= iMaxInCell, and each petal then
 					' stands for j points. With a busiest cell of 25 and MaxPetals 10, j is 3, and
 					' that cell draws 9 petals. CLng keeps the product from overflowing Integer.
-					For j = 1 To iMaxInCell + 1
+					For j = 1 To iMaxInCell
 						If CLng(j) * Sc.Sun.MaxPetals >= iMaxInCell Then
 							NumberOfPetals = j
 							Exit For
