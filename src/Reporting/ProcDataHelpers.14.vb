@@ -253,7 +253,7 @@ Partial Module ProcDataHelpers
     Public Function GetColumnWidth(pSheetView As FarPoint.Win.Spread.SheetView, pColIndex As Integer, Optional pSkipHeader As Boolean = False, Optional pUseDefaultWidth As Boolean = True, Optional pMaxWidth As Integer = 0) As Integer
         Dim CellFont As Font
         Dim FmtString As String
-        Dim Gfx As Graphics
+        Dim Gfx As Graphics = Nothing
         Dim LastRow As Integer
         Dim MaxWidth As Single
         Dim CellValue As Object
@@ -378,6 +378,9 @@ Partial Module ProcDataHelpers
         Catch ex As Exception
             ' Any failure, including one while measuring, returns the default column width and
             ' ignores pMaxWidth.
+            If Gfx IsNot Nothing Then
+                Gfx.Dispose()
+            End If
             MaxWidth = pSheetView.Columns.Default.Width
         End Try
 
