@@ -435,7 +435,7 @@ Partial Module ProcDataHelpers
                 Case 6
                     If dF > 0 Then dTransformed = 1 / Math.Sqrt(dF)
                 Case 7
-                    If dF <> 0 Then dTransformed = Math.Abs(dF) ^ (-0.333333333333333)
+                    If dF <> 0 Then dTransformed = Math.Sign(dF) * Math.Abs(dF) ^ (-0.333333333333333)
                 Case 8
                     If dF > 0 Then dTransformed = SpecialFunctions.Log10(dF)
                 Case 9
