@@ -18,6 +18,7 @@ Partial Module ProcDataHelpers
         Dim skipGrid As Boolean
         Dim startPos As Long
         Dim checkPos As Long
+        Dim suspendCount As Integer
 
         Try
             If stopStage > 0 Then
@@ -29,7 +30,7 @@ Partial Module ProcDataHelpers
             'header and sheet options
             ReadFileHeader(header, stream)
             ReadSheetOptions(groupBy, stream)
-            AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.SuspendLayout()
+            AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.SuspendLayout() : suspendCount += 1
             ' The first two stages are each followed by a copy of the leading marker. A mismatch
             ' shows the stream is out of step with what was written and is sent to the Catch as a
             ' failure.
@@ -44,7 +45,7 @@ Partial Module ProcDataHelpers
 
             'value labels
             ReadValueLabels(valueLabels, stream)
-            AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.SuspendLayout()
+            AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.SuspendLayout() : suspendCount += 1
             checkPos = stream.ReadInt64()
             Cursor.Current = Cursors.WaitCursor
             If startPos <> checkPos Then
@@ -56,13 +57,13 @@ Partial Module ProcDataHelpers
 
             'sheet size, variables and selection
             ReadSheetSize(colCount, rowCount, stream, skipGrid)
-            AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.SuspendLayout()
+            AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.SuspendLayout() : suspendCount += 1
             Cursor.Current = Cursors.WaitCursor
             ReadVarInfos(varInfos, colCount, stream, skipGrid)
-            AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.SuspendLayout()
+            AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.SuspendLayout() : suspendCount += 1
             Cursor.Current = Cursors.WaitCursor
             ReadSelectionIndexes(stream, skipGrid)
-            AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.SuspendLayout()
+            AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.SuspendLayout() : suspendCount += 1
             If stopStage = 3 Then
                 Return startPos
             End If
@@ -71,6 +72,10 @@ Partial Module ProcDataHelpers
             Cursor.Current = Cursors.Default
             failed = True
             startPos = 0
+        Finally
+            For resumeIdx As Integer = 1 To suspendCount
+                AppHost.ActiveDataFactory.GetActiveForm().PreviewSpread.ResumeLayout()
+            Next
         End Try
         Return startPos
     End Function
