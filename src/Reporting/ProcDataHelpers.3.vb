@@ -78,7 +78,7 @@ Namespace Reporting
                     result = Replace(result, StringTable.ReadString(388016), Values.SecondaryText, 1, -1, CompareMethod.Binary)
                 End If
             End If
-            Return (result)
+            Return (If(result, ""))
         End Function
 #End Region
 
