@@ -327,6 +327,7 @@ Partial Module ProcDataHelpers
             NewLine = GlobalSettings.SeriesNameFormat & StringTable.ReadString(1441772)
             If PathHelper.IsEmptyName(NewLine) Then
                 DF.OpenFile(PathHelper.OpenMode.Input, NewLine, False)
+                Try
                 Do Until DF.AtEndOfText()
                     DF.ReadLineInto(NewLine)
                     NewLine = Trim(NewLine)
@@ -349,7 +350,9 @@ Partial Module ProcDataHelpers
                         Records(OpenSessionCount).Description = Temp(3)
                     End If
                 Loop
-                DF.Close()
+                Finally
+                    DF.Close()
+                End Try
             End If
         Catch ex As Exception
 
