@@ -467,7 +467,7 @@ Partial Module ProcDataHelpers
                                 ' At least two values are needed because the variance divides by
                                 ' numericCount - 1.
                                 If numericCount > 1 Then
-                                    If (options.DataTypes2(21) Or options.DataTypes2(19) Or options.DataTypes2(20) Or options.DataTypes2(17) Or options.DataTypes2(18) Or options.DataTypes2(38) Or options.DataTypes2(39) Or options.DataTypes2(40) Or options.DataTypes2(41) Or options.DataTypes2(42) Or options.DataTypes2(43)) <> 0 Then
+                                    If (options.DataTypes2(21) Or options.DataTypes2(19) Or options.DataTypes2(20) Or options.DataTypes2(17) Or options.DataTypes2(18) Or options.DataTypes2(38) Or options.DataTypes2(39) Or options.DataTypes2(40) Or options.DataTypes2(41) Or options.DataTypes2(42) Or options.DataTypes2(43) Or options.DataTypes2(44)) <> 0 Then
                                         Try
                                             sumSq = 0
                                             sumCube = 0
