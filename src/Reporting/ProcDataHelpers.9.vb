@@ -456,6 +456,7 @@ Partial Module ProcDataHelpers
         Catch exc As System.Exception
             retval = ""
             DataRec.IsMissing = True
+            ResolveCellValue = retval
         End Try
     End Function
     ''' <summary>
@@ -591,6 +592,7 @@ Partial Module ProcDataHelpers
         Catch exc As System.Exception
             retval = ""
             DataRec.IsMissing = True
+            GetCellFormattedValue = retval
         End Try
     End Function
 End Module
