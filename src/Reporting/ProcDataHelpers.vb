@@ -233,6 +233,9 @@ Namespace Reporting
             If GlobalSettings.ShowHeaders Then
                 My.Forms.GrdFrm.GetWorker().CancelAsync()
                 Application.DoEvents()
+                Do While My.Forms.GrdFrm.GetWorker().IsBusy
+                    Application.DoEvents()
+                Loop
                 GlobalSettings.ShowHeaders = False
             End If
             LoadWorkbook(FileName, My.Forms.GrdFrm, SkipRefresh, Cancelled)
@@ -295,6 +298,9 @@ Namespace Reporting
             If Session.IsOpen Then
                 Session.Close()
             End If
+            My.Forms.GrdFrm.PreviewSpread.ResumeLayout(False)
+            My.Forms.GrdFrm.PreviewSpread.ResumeLayout(False)
+            My.Forms.GrdFrm.PreviewSpread.ResumeLayout(False)
             My.Forms.GrdFrm.PreviewSpread.ResumeLayout()
             My.Forms.GrdFrm.GrdFrmLoadedFlag = WasLoaded
         End Sub

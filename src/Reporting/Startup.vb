@@ -267,6 +267,9 @@ Namespace Reporting
                 ' chance to be handled before the busy check.
                 AppHost.Forms.GetGrdForm().GetBackgroundWorker().CancelAsync()
                 System.Windows.Forms.Application.DoEvents()
+                Do While AppHost.Forms.GetGrdForm().GetBackgroundWorker().IsBusy
+                    System.Windows.Forms.Application.DoEvents()
+                Loop
                 GlobalSettings.ShowHeaders = False
             End If
 
