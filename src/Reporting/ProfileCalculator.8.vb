@@ -140,7 +140,7 @@ Partial Friend NotInheritable Class ProfileCalculator
             _lastIndex = 25
             'Send negative points
             For _currentIndex = 1 To _validCount
-                If _interpolationFlag = 0 Then
+                If _interpolationFlag = 0 OrElse _seriesValues(_currentIndex) = -1.7E+308 Then
                     _currentTabulatedValue = _seriesValues(_currentIndex)
                 Else
                     ' A nonzero _interpolationFlag means the stored values are base-10 logs, so
