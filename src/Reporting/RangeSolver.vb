@@ -478,6 +478,7 @@ Namespace Reporting
             Key &= StringTable.ReadString(534172)
             Key &= StringTable.ReadString(534181)
             Key &= StringTable.ReadString(534215)
+            Key = Key & StringTable.ReadString(78222) & Arg4.ToString()
             Return Key
         End Function
 
