@@ -9,7 +9,7 @@ Namespace Reporting
             If (value >= 1) Then
                 ArcSineAngle = 1.57079632679489
             ElseIf (value <= -1) Then
-                ArcSineAngle = 4.71238898038467
+                ArcSineAngle = -1.57079632679489
             ElseIf (value = 0) Then
                 ArcSineAngle = 0
             ElseIf (value > 0) Then
