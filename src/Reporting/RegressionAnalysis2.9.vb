@@ -68,7 +68,7 @@ Partial Friend NotInheritable Class RegressionAnalysis2
 					RowCells(6) = StringTable.ReadString(202328)
 				End If
 			Else
-				RowCells(7) = ""
+				RowCells(6) = ""
 			End If
 
 			' Print out the line.
