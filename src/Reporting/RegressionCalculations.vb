@@ -30,8 +30,8 @@ Module RegressionCalculations
         AWind.Curve.Leverage = 0#
         Missing = 0
         For k = 1 To Sc.NAX
-            ' A missing predictor in the lagged row makes every output of this row missing.
-            If XwOld.Xd(Sc.Indices(k)) = -1.7 * 10 ^ 308 Then Missing = 1
+            ' A missing predictor in this row or the lagged row makes every output of this row missing.
+            If XwOld.Xd(Sc.Indices(k)) = -1.7 * 10 ^ 308 Or AWind.Observations.Xd(Sc.Indices(k)) = -1.7 * 10 ^ 308 Then Missing = 1
         Next
         If Missing = 0 Then
             For j = 1 To Sc.NAX
