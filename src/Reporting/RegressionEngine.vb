@@ -254,7 +254,7 @@ Namespace Reporting
                             ICiy = MR.IC(MR.MCY, k)
                             MR.Mat.Beta(k) = MR.Mat.DataMatrix(IRiy, ICiy) / MR.Mat.DataMatrix(IRii, ICii)              'solve for the x variable(the key output)
                             If i <> MR.NAX Then
-                                l = k + 1
+                                l = i + 1
                                 For j = l To MR.NAX
                                     m = MR.Indices(j)
                                     IRkm = MR.IR(m, k)
@@ -1056,7 +1056,7 @@ Namespace Reporting
                             ICiy = MR.IC(MR.MCY, j)
                             MR.Mat.Beta(j) = MR.Mat.DataMatrix(IRiy, ICiy) / MR.Mat.DataMatrix(IRii, ICii)              'solve for the x variable(the key output)
                             If i <> MR.NAX Then
-                                For k = j + 1 To MR.NAX
+                                For k = i + 1 To MR.NAX
                                     l = MR.Indices(k)
                                     IRij = MR.IR(l, j)
                                     ICij = MR.IC(l, j)
