@@ -458,6 +458,7 @@ Module RegressionModule
 			Inst.NumRows = NumRows
 			Inst.PLPn = CType(PLPn.Clone(), LegendStructures.PenType)
 			Inst.PlotModel = PlotModel
+			Inst.PlotSubtitle = PlotSubtitle
 			Inst.PlotSubType = PlotSubType
 			If Not PPlotIndx Is Nothing Then
 				Inst.PPlotIndx = CType(PPlotIndx.Clone(), Integer())
@@ -1185,6 +1186,7 @@ Module RegressionModule
 			Inst.FormError = FormError
 			Inst.FormStr = FormStr
 			Inst.FmtB = FmtB
+			Inst.FmtBdbl = FmtBdbl
 			Inst.FmtPr = FmtPr
 			Inst.FmtPct = FmtPct
 			Inst.FmtY = FmtY
