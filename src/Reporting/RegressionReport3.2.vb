@@ -67,9 +67,9 @@ Partial Module RegressionReport3
         End If
         With reg.BootstrapType
             For .j = 1 To bootCount
-                ' Each replicate draws one index set. Redos reuse it.
-                ChartHelpers.GenerateRandomIndices(reg.BootstrapType.N, sampleIndex)
+                ' Each attempt draws its own index set, so a redo uses a new resample.
                 For attempt = 1 To reg.BootstrapType.Redos 'redos due to accuracy problems in regression calcs.
+                    ChartHelpers.GenerateRandomIndices(reg.BootstrapType.N, sampleIndex)
                     FitBootstrapSample(xValues, yValues, weights, residuals, sampleIndex, reg.BootstrapType)
                     If reg.BootstrapType.Trouble = 0 Then Exit For
                 Next attempt
@@ -336,7 +336,7 @@ Partial Module RegressionReport3
         Else
             If sxx > boot.Azero Then
                 boot.LRB.B1.X(slot) = sxy / sxx
-                If System.Math.Abs(sxx) > boot.Azero Then
+                If System.Math.Abs(sxy) > boot.Azero Then
                     slope = syy - sxx + System.Math.Sqrt(System.Math.Abs(System.Math.Pow(syy - sxx, 2.0) + 4.0 * System.Math.Pow(sxy, 2.0)))
                     boot.LRB.Bo1.X(slot) = slope / (2.0 * sxy)
                 Else
