@@ -183,7 +183,7 @@ Partial Module RegressionReport3
                     End If
                     reg.VarianceCovariance(1, 1) = reg.InverseCrossProductMatrix(1, 1) * reg.MeanSquaredError
                     reg.SeBeta(1) = Math.Sqrt(Math.Abs(reg.VarianceCovariance(1, 1)))
-                    If reg.StdDevX > 0.0 Then
+                    If reg.StdDevY > 0.0 Then
                         ' With no intercept, X on Y is fitted through the origin using raw sums,
                         ' then inverted to a Y-on-X slope. Only element 1 is set in this branch.
                         reg.SlopeXOnY(1) = reg.CrossProductMatrix(1, 2) / reg.CrossProductMatrix(2, 2)
@@ -194,7 +194,7 @@ Partial Module RegressionReport3
                         reg.SlopeXOnY(1) = 0.0
                     End If
 
-                    If Math.Abs(reg.CrossProductMatrix(1, 1)) > GlobalSettings.ChartScale Then
+                    If Math.Abs(reg.CrossProductMatrix(1, 2)) > GlobalSettings.ChartScale Then
                         ' With no intercept, these are raw moments about zero divided by
                         ' SampleCount, not centred variances.
                         varY = reg.CrossProductMatrix(2, 2) / reg.SampleCount
