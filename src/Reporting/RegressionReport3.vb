@@ -128,7 +128,7 @@ Partial Module RegressionReport3
             Dim yi As Double 'y at the current row
             Dim xxi As Double
 
-            Dim t As Double ' Squared deviation from x mean less the mean square of x
+            Dim t As Double ' Squared deviation from x mean less its weighted mean
             Dim s As Double ' Deviation from y mean
             Dim u As Double ' Deviation from x mean
 
@@ -181,7 +181,7 @@ Partial Module RegressionReport3
                     xi = xValues(ix)
                     yi = yValues(ix)
                     u = xi - sumx
-                    t = u * u - sumx2
+                    t = u * u - (sumx2 - sumx * sumx)
                     s = yi - sumyx
                     Sxx += wt * u * u
                     Sxu += wt * u * t
@@ -196,8 +196,9 @@ Partial Module RegressionReport3
                 ' is near zero the fit drops the quadratic term and falls back to a straight line,
                 ' and then to a flat line at the weighted mean of y.
                 If y > tolerance Then
-                    slope = (Suu * Sy + Sxu * D1) / y
-                    quadratic = (Sxu * Sy + Sxx * D1) / y
+                    slope = (Suu * Sy - Sxu * D1) / y
+                    quadratic = (Sxx * D1 - Sxu * Sy) / y
+                    slope = slope - 2.0 * quadratic * sumx
                     intercept = sumyx - (slope * sumx) - (quadratic * sumx2)
                 ElseIf Sxx > tolerance Then
                     quadratic = 0
@@ -457,7 +458,7 @@ Partial Module RegressionReport3
                 If Abs(tdelta - delta) < tolerance Then Exit Do
                 iteration += 1
             Loop Until iteration > 151
-            If Abs(exactLower) > Abs(exactUpper) Then SpecialFunctions.Swap(exactLower, exactUpper)
+            If exactLower > exactUpper Then SpecialFunctions.Swap(exactLower, exactUpper)
         End If
 
     End Sub
@@ -967,9 +968,11 @@ Partial Module RegressionReport3
             ' S is moved one step toward zero before scaling. With S = 4 and s = 8.667, z = 3 /
             ' 2.944 = 1.019.
             zValue = (SADI + 1.0) / System.Math.Sqrt(s)
-        Else
+        ElseIf SADI > 0 Then
             'Continuity correction
             zValue = (SADI - 1.0) / System.Math.Sqrt(s)
+        Else
+            zValue = 0.0
         End If
 
     End Sub
