@@ -73,8 +73,8 @@ Namespace Reporting
                 If (_model.DW.NegProb < 0.0) Then 'check for no test
                     _currentLine = ""
                 Else
-                    ' The negative-correlation verdict is judged against AlphaTests.
-                    If (_model.DW.NegProb < _model.AlphaTests) Then
+                    ' The negative-correlation verdict is judged against AlphaAssumptions.
+                    If (_model.DW.NegProb < _model.AlphaAssumptions) Then
                         _currentLine = StringTable.ReadString(202321)
                     Else
                         _currentLine = StringTable.ReadString(202328)
