@@ -127,8 +127,9 @@ Namespace Reporting
                     End If
                 Else
                     If (_model.DfBetasFlag = 1) Then
-                        For _loopIndex = 1 To _model.NAX1
+                        For _loopIndex = 0 To _model.NAX
                             _currentIndex = _model.Indices(_loopIndex)
+                            If (_currentIndex = 0) Then _currentIndex = _model.NAX1
                             Matrix(Mode, _currentIndex) = -1.7E+308
                         Next
                     End If

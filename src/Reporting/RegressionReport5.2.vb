@@ -150,8 +150,9 @@ Partial Friend NotInheritable Class RegressionReport5
 			Else
 				'SET DFBETAS ELEMENT = -1.7E+308
 				If _model.DfBetasFlag = 1 Then
-					For _loopIndex = 1 To _model.NAX1
+					For _loopIndex = 0 To _model.NAX
 						RowIndex = _model.Indices(_loopIndex)
+						If RowIndex = 0 Then RowIndex = _model.NAX1
 						_covarianceMatrix(_columnIndex, RowIndex) = -1.7E+308
 					Next
 				End If
