@@ -28,7 +28,7 @@ Partial Friend NotInheritable Class RegressionReport5
             End If
 		End If
         
-		Call AutoReportModule.AppendValues(StringTable.ReadString(583595), 0, _model.NAX, DefaultInt, ListSamples.FormatNumberValue(_model.RSquare, _model.Fmt(2)), DefaultInt, ListSamples.FormatNumberValue(_model.SSModel, _model.Fmt(6)), DefaultInt, ListSamples.FormatNumberValue(_model.MSModel, _model.Fmt(6)), DefaultInt, ListSamples.FormatNumberValue(_model.FRatio, _model.Fmt(12)), DefaultInt, ListSamples.FormatNumberValue(_model.FFProb, _model.Fmt(8)), DefaultInt, _reportState, "", 0)
+		Call AutoReportModule.AppendValues(StringTable.ReadString(583595), 0, _model.NAX, DefaultInt, IIf(_model.RSquare >= 0, ListSamples.FormatNumberValue(_model.RSquare, _model.Fmt(2)), ""), DefaultInt, ListSamples.FormatNumberValue(_model.SSModel, _model.Fmt(6)), DefaultInt, ListSamples.FormatNumberValue(_model.MSModel, _model.Fmt(6)), DefaultInt, ListSamples.FormatNumberValue(_model.FRatio, _model.Fmt(12)), DefaultInt, ListSamples.FormatNumberValue(_model.FFProb, _model.Fmt(8)), DefaultInt, _reportState, "", 0)
 		
 		HeaderCount = 1
 		
