@@ -10,7 +10,7 @@ Partial Friend NotInheritable Class RegressionReport6
         StyleMapper.AppendLine(_panel.RichTextBox_Notes, StringTable.ReadString(1327029))
 
         TableRowCount = 0
-        For _rowIndex = 0 To _model.Rob.iter - 1
+        For _rowIndex = 0 To _model.Rob.iter
             ' TableRowCount is reset before the loop and incremented for every row, so the title
             ' and header rows are written only once, before the first iteration.
             If (TableRowCount = 0) Then

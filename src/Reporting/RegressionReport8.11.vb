@@ -141,7 +141,7 @@ Partial Friend NotInheritable Class RegressionReport8
 
         AutoReportModule.WriteSectionList(4, 3, sectionCount, sectionList)
 
-        For iteration = 0 To model.Rob.iter - 1
+        For iteration = 0 To model.Rob.iter
             ReDim cells(8)
             If rowCount = 0 Then
                 title = StringTable.ReadString(1214470) & model.MdlTitle
