@@ -51,15 +51,15 @@ Namespace Reporting
 				If MR(1).BT.j Mod 20 = 0 Then StyleMapper.AppendLine(g.RichTextBox_Notes, StringTable.ReadString(963946) & CStr(MR(1).BT.j))
 
 				If MR(1).BT.j Mod 100 = 0 Then Call ChartHelpers.PollForCancel()
-				Call ChartHelpers.GenerateRandomIndices(MR(1).BT.N, iv)
-				For jrealrow = 1 To x
-					' Both models get the same resampled rows, so each product pairs coefficients
-					' from one sample.
-					MR(1).ArrayData.Row(jrealrow) = CInt(Rows(iv(jrealrow)))
-					MR2(1).ArrayData.Row(jrealrow) = CInt(Rows(iv(jrealrow)))
-				Next jrealrow
-
 				For j = 1 To MR(1).BT.Redos
+					Call ChartHelpers.GenerateRandomIndices(MR(1).BT.N, iv)
+					For jrealrow = 1 To x
+						' Both models get the same resampled rows, so each product pairs coefficients
+						' from one sample.
+						MR(1).ArrayData.Row(jrealrow) = CInt(Rows(iv(jrealrow)))
+						MR2(1).ArrayData.Row(jrealrow) = CInt(Rows(iv(jrealrow)))
+					Next jrealrow
+
 					Call FitRobustSample(MR(1), MR2(1), g)
 					If MR(1).BT.Trouble = 0 Then Exit For
 				Next j
