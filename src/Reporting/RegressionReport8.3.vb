@@ -238,11 +238,11 @@ Partial Friend NotInheritable Class RegressionReport8
 
 				If MyModel.DfBetasFlag = 1 Then
 
-					For ms9 = 1 To MyModel.NAX1
+					For ms9 = 0 To MyModel.NAX
 
 						ms8 = MyModel.Indices(ms9)
 
-						Dfbetas(ms4, ms8) = -1.7E+308
+						If ms8 <> 0 Then Dfbetas(ms4, ms8) = -1.7E+308 Else Dfbetas(ms4, MyModel.NAX1) = -1.7E+308
 
 					Next
 

@@ -172,9 +172,9 @@ Namespace Reporting
 
                 Else
                     If _modelResult.DfBetasFlag = 1 Then
-                        For _alphaIndex = 1 To _modelResult.NAX1
+                        For _alphaIndex = 0 To _modelResult.NAX
                             _termNumber = _modelResult.Indices(_alphaIndex)
-                            _matrixValues(_rowIndex, _termNumber) = -1.7E+308
+                            If _termNumber <> 0 Then _matrixValues(_rowIndex, _termNumber) = -1.7E+308 Else _matrixValues(_rowIndex, _modelResult.NAX1) = -1.7E+308
                         Next
                     End If
                 End If 'forced to take out observation
