@@ -71,7 +71,7 @@ Namespace Reporting
                         TempList(3) = ListSamples.FormatNumberValue(DirectSe.Mat.SeBeta(1), Direct.Fmt(10))
                         TempList(4) = ListSamples.FormatNumberValue(DirectSe.Mat.TvBeta(1), Direct.Fmt(12))
                         TempList(5) = ListSamples.FormatNumberValue(DirectSe.Mat.TpBeta(1), Direct.Fmt(8))
-                        If Direct.Mat.SeBeta(1) > 0 Then
+                        If DirectSe.Mat.SeBeta(1) > 0 Then
                             TempList(6) = ListSamples.FormatNumberValue(Direct.Mat.Beta(1) - Direct.TTValue * DirectSe.Mat.SeBeta(1), Direct.Fmt(1))
                             TempList(7) = ListSamples.FormatNumberValue(Direct.Mat.Beta(1) + Direct.TTValue * DirectSe.Mat.SeBeta(1), Direct.Fmt(1))
                         End If
