@@ -969,7 +969,7 @@ Module ModelBuilder2
             For k = 1 To regression.NumVars
                 regression.Mdl.VLab(k) = ProcDataHelpers.GetVarDisplayName(regression.Mdl.Vars(k), displayMode, 0)
                 regression.Vt(k) = regression.Mdl.Vars(k).Var.Clone
-                If k > regression.NumNXVars And k <= regression.Mdl.NumXVars + regression.NumCXVars Then regression.Vt(k).InternalType = ZENDEZO.Enums._InternalType.TextOrNumeric
+                If k > regression.NumNXVars And k <= regression.Mdl.NumXVars Then regression.Vt(k).InternalType = ZENDEZO.Enums._InternalType.TextOrNumeric
                 If regression.MaxColUsed < regression.Mdl.Vars(k).Var.VarNo Then
                     regression.MaxColUsed = regression.Mdl.Vars(k).Var.VarNo
                 End If
@@ -1087,7 +1087,7 @@ Module ModelBuilder2
             For k = 1 To regression.NumVars
                 regression.Mdl.VLab(k) = ProcDataHelpers.GetVarDisplayName(regression.Mdl.Vars(k), displayMode, 0)
                 regression.Vt(k) = regression.Mdl.Vars(k).Var.Clone
-                If k > regression.NumNXVars And k <= regression.Mdl.NumXVars + regression.NumCXVars Then regression.Vt(k).InternalType = ZENDEZO.Enums._InternalType.TextOrNumeric
+                If k > regression.NumNXVars And k <= regression.Mdl.NumXVars Then regression.Vt(k).InternalType = ZENDEZO.Enums._InternalType.TextOrNumeric
                 If regression.MaxColUsed < regression.Mdl.Vars(k).Var.VarNo Then regression.MaxColUsed = regression.Mdl.Vars(k).Var.VarNo
             Next k
             Select Case panel(orderItem).V(0)
@@ -1192,7 +1192,7 @@ Module ModelBuilder2
             For k = 1 To regression.NumVars
                 regression.Mdl.VLab(k) = ProcDataHelpers.GetVarDisplayName(regression.Mdl.Vars(k), displayMode, 0)
                 regression.Vt(k) = regression.Mdl.Vars(k).Var.Clone
-                If k > regression.NumNXVars And k <= regression.Mdl.NumXVars + regression.NumCXVars Then regression.Vt(k).InternalType = ZENDEZO.Enums._InternalType.TextOrNumeric
+                If k > regression.NumNXVars And k <= regression.Mdl.NumXVars Then regression.Vt(k).InternalType = ZENDEZO.Enums._InternalType.TextOrNumeric
                 If regression.MaxColUsed < regression.Mdl.Vars(k).Var.VarNo Then
                     regression.MaxColUsed = regression.Mdl.Vars(k).Var.VarNo
                 End If

@@ -205,9 +205,9 @@ Module RegressionEntry
             ' YPos, then the optional frequency variable. Example: 2 numeric, 1 categorical and 1
             ' frequency variable give YPos=4, NumVars=5 and FreqPos=5.
             .YPos = .NumNXVars + .NumCXVars + 1
-            .NumVars = .NumNXVars + .NumCXVars + 1 + .NumFVars
             ' Only the first frequency variable is placed in Mdl.Vars.
             If .NumFVars > 1 Then .NumFVars = 1
+            .NumVars = .NumNXVars + .NumCXVars + 1 + .NumFVars
             If .NumFVars > 0 Then
                 .FreqPos = .NumVars
                 .FreqColumn = .FVars(1).Var.VarNo
@@ -252,7 +252,7 @@ Module RegressionEntry
             For termNumber = 1 To .NumVars
                 .Mdl.VLab(termNumber) = ProcDataHelpers.GetVarDisplayName(.Mdl.Vars(termNumber), .VariableNames, 0)
                 .Vt(termNumber) = .Mdl.Vars(termNumber).Var.Clone()
-                If (termNumber > .NumNXVars And termNumber <= .Mdl.NumXVars + .NumCXVars) Then
+                If (termNumber > .NumNXVars And termNumber <= .Mdl.NumXVars) Then
                     .Vt(termNumber).InternalType = ZENDEZO.Enums._InternalType.TextOrNumeric
                 End If
                 ' MaxColUsed ends up as the highest data column any model variable refers to. The

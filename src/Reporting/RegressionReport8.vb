@@ -191,8 +191,8 @@ Partial Friend NotInheritable Class RegressionReport8
 
         ' Fill the Full Model 
         M_.YPos = M_.NumNXVars + M_.NumCXVars + 1 ' Location of Y variable in the model.
-        M_.NumVars = M_.NumNXVars + M_.NumCXVars + 1 + M_.NumFVars ' Number of variables in the model
         If M_.NumFVars > 1 Then M_.NumFVars = 1
+        M_.NumVars = M_.NumNXVars + M_.NumCXVars + 1 + M_.NumFVars ' Number of variables in the model
         If M_.NumFVars > 0 Then
             M_.FreqPos = M_.NumVars
             M_.FreqColumn = M_.FVars(1).Var.VarNo
@@ -236,7 +236,7 @@ Partial Friend NotInheritable Class RegressionReport8
         For i = 1 To M_.NumVars
             M_.Mdl.VLab(i) = ProcDataHelpers.GetVarDisplayName(M_.Mdl.Vars(i), M_.VariableNames, 0)
             M_.Vt(i) = CType(M_.Mdl.Vars(i).Var.Clone(), Values.ValueType)
-            If (i > M_.NumNXVars) And (i <= M_.Mdl.NumXVars + M_.NumCXVars) Then
+            If (i > M_.NumNXVars) And (i <= M_.NumNXVars + M_.NumCXVars) Then
                 M_.Vt(i).InternalType = ZENDEZO.Enums._InternalType.TextOrNumeric
             End If
             ' MaxColUsed ends as the highest column number used by any model variable.

@@ -196,7 +196,7 @@ Namespace Reporting
             For _currentIndex = 1 To _modelResults.NumVars
                 _modelResults.Mdl.VLab(_currentIndex) = ProcDataHelpers.GetVarDisplayName(_modelResults.Mdl.Vars(_currentIndex), _pageIndex, 0)
                 _modelResults.Vt(_currentIndex) = _modelResults.Mdl.Vars(_currentIndex).Var.Clone
-                If (_currentIndex > _modelResults.NumNXVars) And (_currentIndex <= _modelResults.Mdl.NumXVars + _modelResults.NumCXVars) Then
+                If (_currentIndex > _modelResults.NumNXVars) And (_currentIndex <= _modelResults.Mdl.NumXVars) Then
                     _modelResults.Vt(_currentIndex).InternalType = ZENDEZO.Enums._InternalType.TextOrNumeric
                 End If
                 If _modelResults.MaxColUsed < _modelResults.Mdl.Vars(_currentIndex).Var.VarNo Then _modelResults.MaxColUsed = _modelResults.Mdl.Vars(_currentIndex).Var.VarNo
