@@ -46,8 +46,8 @@ Partial Friend NotInheritable Class RegressionReportWriter
         AutoReportModule.Invoke("", 0, "", 0, StringTable.ReadString(1160625), 0, _headerState)
         AutoReportModule.Invoke(StringTable.ReadString(822346), 0, StringTable.ReadString(294819), 0, StringTable.ReadString(1160664), 0, _headerState)
         AutoReportModule.AppendValues(StringTable.ReadString(888732), 0, ListSamples.FormatNumberValue(_modelResult.DW.DW, _modelResult.FmtPr), _doubleFlag, _headerState, "", 0)
-        ' A negative probability gets a blank label. The positive-side probability is judged
-        ' against AlphaAssumptions, while the negative side uses AlphaTests.
+        ' A negative probability gets a blank label. Both the positive-side and negative-side
+        ' probabilities are judged against AlphaAssumptions.
         If _modelResult.DW.PosProb < 0 Then
             _frequencyLabel = ""
         ElseIf _modelResult.DW.PosProb < _modelResult.AlphaAssumptions Then
@@ -58,7 +58,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
         AutoReportModule.AppendValues(StringTable.ReadString(1160695), 0, ListSamples.FormatNumberValue(_modelResult.DW.PosProb, _modelResult.FmtPr), _doubleFlag, _frequencyLabel, 0, _headerState, "", 0)
         If _modelResult.DW.NegProb < 0 Then
             _frequencyLabel = ""
-        ElseIf _modelResult.DW.NegProb < _modelResult.AlphaTests Then
+        ElseIf _modelResult.DW.NegProb < _modelResult.AlphaAssumptions Then
             _frequencyLabel = StringTable.ReadString(202321)
         Else
             _frequencyLabel = StringTable.ReadString(202328)
