@@ -156,9 +156,9 @@ Partial Friend NotInheritable Class RegressionReportWriter
             ' YPos, then the optional frequency variable. Example: 2 numeric, 1 categorical and 1
             ' frequency variable give YPos=4, NumVars=5 and FreqPos=5.
             .YPos = .NumNXVars + .NumCXVars + 1
-            .NumVars = .NumNXVars + .NumCXVars + 1 + .NumFVars
             ' Only the first frequency variable is placed in Mdl.Vars.
             If .NumFVars > 1 Then .NumFVars = 1
+            .NumVars = .NumNXVars + .NumCXVars + 1 + .NumFVars
             If .NumFVars > 0 Then
                 .FreqPos = .NumVars
                 .FreqColumn = .FVars(1).Var.VarNo
@@ -204,7 +204,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
             For _termNumber = 1 To .NumVars
                 .Mdl.VLab(_termNumber) = ProcDataHelpers.GetVarDisplayName(.Mdl.Vars(_termNumber), _reportDay, 0)
                 .Vt(_termNumber) = .Mdl.Vars(_termNumber).Var.Clone()
-                If (_termNumber > .NumNXVars And _termNumber <= .Mdl.NumXVars + .NumCXVars) Then
+                If (_termNumber > .NumNXVars And _termNumber <= .Mdl.NumXVars) Then
                     .Vt(_termNumber).InternalType = ZENDEZO.Enums._InternalType.TextOrNumeric
                 End If
                 ' MaxColUsed ends up as the highest data column any model variable refers to. The
