@@ -746,7 +746,7 @@ Module RegressionTypes
       Friend Sub ResizeArrays(ByVal YV As Integer, ByVal XV As Integer)
          ReDim Preserve YMatrix(YV, SampleCount), XMatrix(XV, SampleCount), YData(SampleCount), XData(SampleCount)
          ReDim Preserve Row(SampleCount), YPred_Data(SampleCount), YPredSE_Data(SampleCount), YPredLCL_Data(SampleCount), YPredUCL_Data(SampleCount)
-         ReDim Preserve Weights(SampleCount)
+         ReDim Preserve Weights(SampleCount), Diff(SampleCount)
          ReDim Preserve JackBeta(2, SampleCount), RawYResid(SampleCount), XResid(SampleCount), YResid(SampleCount), WeightedResid(SampleCount), Xhat(SampleCount), Yhat(SampleCount)
       End Sub
    End Structure
