@@ -55,7 +55,7 @@ Namespace Reporting
             _rowValues(2) = ListSamples.FormatNumberValue(Humidity * Math.Sqrt(Pressure), Names(1))
             _rowValues(3) = ListSamples.FormatNumberValue(Humidity * Math.Sqrt(Density), Names(1))
             _rowValues(4) = ListSamples.FormatNumberValue(Humidity * Math.Sqrt(Stress), Names(1))
-            _rowValues(5) = ListSamples.FormatNumberValue(Humidity * 100 * Math.Sqrt(Density) / Diameter, Names(1))
+            _rowValues(5) = ListSamples.FormatNumberValue(Humidity * 100 * Math.Sqrt(Density) / Diameter, Names(2))
             AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, _rowValues(7), Alignment, Cursor, "", 0)
 
             ReDim _rowValues(6)
