@@ -38,7 +38,6 @@ Namespace Reporting
 
             For Hits = 1 To Edges
                 MatrixPrintHelpers.MapTriangularIndex(InitialIndex, Hits, Channel, Mask)
-                Lambdas(Hits) = Covariance(Channel, Mask)
                 Lambdas(0) = Lambdas(0) - Lambdas(Hits) * Kappas(Hits)
             Next
 
@@ -144,9 +143,7 @@ Namespace Reporting
             ' The overall mean uses the Kappas values in place of per-cell codes.
             Baselines(0) = Lambdas(0)
             For Limit = 1 To Edges
-                If Coefficients2(Limit) <> 0 Then
-                    Baselines(0) = SpecialFunctions.SafeAdd(Baselines(0), Lambdas(Limit) * Kappas(Limit))
-                End If
+                Baselines(0) = SpecialFunctions.SafeAdd(Baselines(0), Lambdas(Limit) * Kappas(Limit))
             Next
             If Math.Abs(Baselines(0)) <= GlobalSettings.ChartScale Then
                 Baselines(0) = 0
