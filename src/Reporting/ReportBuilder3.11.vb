@@ -135,10 +135,10 @@ Namespace Reporting
                     For srcCol = FirstColumnIndex To LastColumn
                         nCols = nCols + 1
                         counts(nRows, nCols) = CDbl(Cells(srcRow + 1, srcCol + 1 - 1))
-                        ' Column labels are built only on the pass for source row 1. Each one
+                        ' Column labels are built only on the pass for the first source row. Each one
                         ' joins row 0, a separator and row 1 when row 0 is not empty, and is row 1
                         ' alone otherwise.
-                        If srcRow = 1 Then
+                        If srcRow = FirstRowIndex Then
                             columnLabels(nCols) = CStr(NewLateBinding.LateGet(Nothing, GetType(Strings), StringTable.ReadString(456682), New Object() {If(Cells(0, srcCol) <> "", Cells(0, srcCol) & StringTable.ReadString(50523), "") & Cells(1, srcCol)}, Nothing, Nothing, Nothing))
                         End If
                     Next
