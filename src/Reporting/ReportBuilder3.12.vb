@@ -355,8 +355,8 @@ Partial Friend NotInheritable Class ReportBuilder3
 				Ceiling = 0
 			End If
 			Ordinal = LastColumn - Iterations - Bay
-			If Ordinal < LastRow - Grade - FirstRowOffset Then Ordinal = LastRow - Grade - FirstRowOffset
-			' Ordinal is the larger of the nonempty row and column counts. Any nonzero product is
+			If Ordinal > LastRow - Grade - FirstRowOffset Then Ordinal = LastRow - Grade - FirstRowOffset
+			' Ordinal is the smaller of the nonempty row and column counts. Any nonzero product is
 			' treated as True.
 			If Angle * Angle * (Ordinal - 1) Then
 				Modulus = 2 * Ordinal * (WindLoad - Tau) / (Angle * Angle * (Ordinal - 1))
