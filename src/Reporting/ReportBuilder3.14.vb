@@ -276,9 +276,9 @@ Friend NotInheritable Partial Class ReportBuilder3
 							HarmonicN = 1.0 / HarmonicN
 							TemporaryResults.ArcsineStdErrors(JJ, KK) = Math.Sqrt(Math.Abs(TemporaryResults.Tolerance / (HarmonicN + 0.5)))
 							If (TemporaryResults.ArcsineStdErrors(JJ, KK) > 0.0) Then
-								' This z keeps its sign, while the unequal-size branch uses the
-								' absolute difference.
-								TemporaryResults.ArcsineZ(JJ, KK) = TemporaryResults.ArcsineDifferences(JJ, KK) / TemporaryResults.ArcsineStdErrors(JJ, KK)
+								' This z uses the absolute difference, as the unequal-size
+								' branch does.
+								TemporaryResults.ArcsineZ(JJ, KK) = Math.Abs(TemporaryResults.ArcsineDifferences(JJ, KK)) / TemporaryResults.ArcsineStdErrors(JJ, KK)
 								TemporaryResults.ArcsineCritical(JJ, KK) = CriticalValue
 								TemporaryResults.ArcsinePValues(JJ, KK) = DistributionFunctions.SolveForParameter(TemporaryResults.ArcsineZ(JJ, KK), TemporaryResults.TableCount, 10000.0)
 							End If
