@@ -25,11 +25,11 @@ Partial Friend NotInheritable Class ReportBuilder3
         Else
             ' The sample odds ratio is 0 here, so only the upper limit is searched upward from a
             ' small start. For example, dN2 = 20 gives 0.005.
-            If ((dSucc1 = 0.0) And (dSucc2 = dN2)) Then
+            If ((dSucc1 = 0.0) Or (dSucc2 = dN2)) Then
                 dLowerPsi = 0.0
                 Dim dStart As Double = 0.1 / dN2
                 dUpperPsi = RunIterativeSolve(iLimit, dSucc1, dN1, dSucc2, dN2, iPrecision, x2L, x2U, dStart, iReserved, 1)
-            ElseIf ((dSucc1 = dN1) And (dSucc2 = 0.0)) Then
+            ElseIf ((dSucc1 = dN1) Or (dSucc2 = 0.0)) Then
                 dUpperPsi = dLarge
                 Dim dStart As Double = 100.0 * dN1
                 dLowerPsi = RunIterativeSolve(iLimit, dSucc1, dN1, dSucc2, dN2, iPrecision, x2L, x2U, dStart, iReserved, 0)
