@@ -161,7 +161,7 @@ Namespace Reporting
                     subtitle = CellClassifier.FormatFactorLabel(AppHost.ActiveDataFactory.GetActiveForm().GroupSettings.GroupIndex, AppHost.ActiveDataFactory.GetActiveForm().GroupSettings.Bp, AppHost.ActiveDataFactory.GetActiveForm().GroupSettings.Break, AppHost.ActiveDataFactory.GetActiveForm().GroupSettings.BreakValues, BreakParameters(1).VariableNames, BreakParameters(1).ValueLabels, True)
                 End If
             End If
-            BarChartRenderer.InitTwoWayData(LastRow, LastColumn, data, rowLabels, columnLabels, Comment, FooterText, Description, title, subtitle, BoxPlot, 0)
+            BarChartRenderer.InitTwoWayData(LastRow - Grade, LastColumn - Iterations, data, rowLabels, columnLabels, Comment, FooterText, Description, title, subtitle, BoxPlot, 0)
             BarChartRenderer.ShowPlotEditor(50, kind, CellTotal, BoxPlot, Lap, Captions, PanelObjects(captionIndex).V(0), CInt(PanelObjects(valueIndex).V(0)), Panel2, IsPreview)
         End Sub
     End Class
