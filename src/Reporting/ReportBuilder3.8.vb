@@ -63,6 +63,7 @@ Namespace Reporting
 					' replaced, so these rows must follow the first.
 					_rowValues(1) = StringTable.ReadString(1409210)
 					_rowValues(5) = ListSamples.FormatNumberValue(.LowerTailProbability, Summary)
+					_rowValues(6) = Nothing
 					If .LowerTailProbability <> -1.7E+308 Then
 						Name = If(.LowerTailProbability < _threshold, StringTable.ReadString(202321), StringTable.ReadString(202328))
 						_rowValues(6) = Name
@@ -71,6 +72,7 @@ Namespace Reporting
 
 					_rowValues(1) = StringTable.ReadString(1409251)
 					_rowValues(5) = ListSamples.FormatNumberValue(.TwoSidedPValue, Summary)
+					_rowValues(6) = Nothing
 					If .TwoSidedPValue <> -1.7E+308 Then
 						Name = If(.TwoSidedPValue < _threshold, StringTable.ReadString(202321), StringTable.ReadString(202328))
 						_rowValues(6) = Name
