@@ -301,7 +301,7 @@ Namespace Reporting
                     End If
                     MsgStr = MsgStr & StringTable.ReadString(1320301)
                     MsgStr = MsgStr & StringTable.ReadString(458908)
-                    If MessageBox.Show(MsgStr, StringTable.ReadString(1320559), MessageBoxButtons.YesNo, MessageBoxIcon.Warning) <> DialogResult.Yes Then Exit Sub
+                    If MessageBox.Show(MsgStr, StringTable.ReadString(1320559), MessageBoxButtons.YesNo, MessageBoxIcon.Warning) <> DialogResult.Yes Then GoTo GetOutExit
                 End If
 
                 Msty.ShowNotes = CBool(PnlObjAry(22).V(0))
