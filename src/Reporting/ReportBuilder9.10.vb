@@ -54,6 +54,7 @@ Partial Friend NotInheritable Class ReportBuilder9
 		Else
 			ControlItems(6) = StringTable.ReadString(202328)
 			SecondIndex = 0
+			PlotWidth = 0
 		End If
 		Call AutoReportModule.AppendValues(ControlItems(1), 0, ControlItems(2), 0, ControlItems(3), 0, ControlItems(4), DefaultFlag, ControlItems(5), DefaultFlag, ControlItems(6), DefaultFlag, HeTestOptions, "", 0)
 
