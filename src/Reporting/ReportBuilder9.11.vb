@@ -34,11 +34,11 @@ Namespace Reporting
             LeftSlope = (Lambda - MidPoint - InnerValue) / Config.Value03
             Beta = (Lambda - MidPoint - Epsilon) / Config.Value03
 
-            ' LeftSlope is negated so both probabilities come from the same tail, which makes
-            ' their absolute difference comparable.
+            ' LeftSlope is negated so each probability is the one-sided value of its own test,
+            ' and the larger of the two is the overall result.
             ConfidenceLevel = DistributionFunctions.StudentTCdf(-LeftSlope, Config.Value10)
             PValue = DistributionFunctions.StudentTCdf(Beta, Config.Value10)
-            AbsDelta = Math.Abs(ConfidenceLevel - PValue)
+            AbsDelta = Math.Max(ConfidenceLevel, PValue)
             ' The absolute value makes the critical value independent of the sign that
             ' ComputeQuantile returns.
             Epsilon2 = Math.Abs(DistributionFunctions.ComputeQuantile(ResidualValue, Config.Value10))
