@@ -109,7 +109,7 @@ Partial Friend NotInheritable Class ReportBuilder9
 
         ControlItems(1) = StringTable.ReadString(994319) + Curves(2).Label + StringTable.ReadString(37224)    ' Strata 2
 
-        ControlItems(2) = Curves(1).Points(1).Count + Curves(2).Points(2).Count
+        ControlItems(2) = Curves(1).Points(2).Count + Curves(2).Points(1).Count
 
         strata2Mean = ListSamples.FormatNumberValue(EffectSize, NumberFormat)
 
