@@ -42,7 +42,7 @@ Partial Friend NotInheritable Class ReportBuilder9
         ControlItems(1) = SelectedTest
         ControlItems(2) = 2
         ControlItems(3) = Curves(2).Label
-        ControlItems(4) = Curves(SelectedTest).Points(1).Value02
+        ControlItems(4) = Curves(SelectedTest).Points(2).Value02
         ControlItems(5) = ListSamples.FormatNumberValue(Curves(SelectedTest).Points(2).Value03, NumberFormat)
         ControlItems(6) = ListSamples.FormatNumberValue(Curves(SelectedTest).Points(2).Value08, DepthFormat)
         ControlItems(7) = ListSamples.FormatNumberValue(Curves(SelectedTest).Points(2).Value09, DepthFormat)
@@ -53,7 +53,7 @@ Partial Friend NotInheritable Class ReportBuilder9
         ControlItems(1) = SelectedTest
         ControlItems(2) = 1
         ControlItems(3) = Curves(2).Label
-        ControlItems(4) = Curves(SelectedTest).Points(2).Value02
+        ControlItems(4) = Curves(SelectedTest).Points(1).Value02
         ControlItems(5) = ListSamples.FormatNumberValue(Curves(SelectedTest).Points(1).Value03, NumberFormat)
         ControlItems(6) = ListSamples.FormatNumberValue(Curves(SelectedTest).Points(1).Value08, DepthFormat)
         ControlItems(7) = ListSamples.FormatNumberValue(Curves(SelectedTest).Points(1).Value09, DepthFormat)
@@ -100,7 +100,7 @@ Partial Friend NotInheritable Class ReportBuilder9
         ControlItems(1) = SelectedTest
         ControlItems(2) = StringTable.ReadString(525888)
         ControlItems(3) = Curves(1).Label & StringTable.ReadString(393449) & Curves(2).Label
-        ControlItems(4) = Curves(SelectedTest).Minimum.Value02
+        ControlItems(4) = Curves(SelectedTest).Maximum.Value02
         ControlItems(5) = ListSamples.FormatNumberValue(Curves(SelectedTest).Maximum.Value03, NumberFormat)
         ControlItems(6) = ListSamples.FormatNumberValue(Curves(SelectedTest).Maximum.Value08, DepthFormat)
         ControlItems(7) = ListSamples.FormatNumberValue(Curves(SelectedTest).Maximum.Value09, DepthFormat)
