@@ -103,14 +103,17 @@ Module ResourceParser
 		Dim p As System.Reflection.Assembly = System.Reflection.Assembly.GetEntryAssembly
 		Dim st As System.IO.Stream = p.GetManifestResourceStream(StringTable.ReadString(1424850))
 		GlobalSettings.PrimarySpreadSkin = FarPoint.Win.Spread.SpreadSkin.Load(st)
+		If st IsNot Nothing Then st.Dispose()
 
 		' A new stream is opened for each skin because the previous load has already read its
 		' stream forward.
 		st = p.GetManifestResourceStream(StringTable.ReadString(1424850))
 		GlobalSettings.SecondarySpreadSkin = FarPoint.Win.Spread.SpreadSkin.Load(st)
+		If st IsNot Nothing Then st.Dispose()
 
 		st = p.GetManifestResourceStream(StringTable.ReadString(1424850))
 		GlobalSettings.ReportSpreadSkin = FarPoint.Win.Spread.SpreadSkin.Load(st)
+		If st IsNot Nothing Then st.Dispose()
 
 	End Sub
 
