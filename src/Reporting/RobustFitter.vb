@@ -89,7 +89,7 @@ Module RobustFitter
                 Select Case Dim1.Rob.bx
                     Case 3
                         PsiVal = 1
-                        WCp(RowNo) = 1
+                        WCp(RowNo) = Xnoi
                     Case 1 'Tukey biweight
                         If absXnoi <= Dim1.Rob.C Then
                             PsiValNum = Xnoi / Dim1.Rob.C
