@@ -546,8 +546,8 @@ Module RoseCalculations
                     ' Two formulas for the mean-direction interval split at R̄ = 2/3. In both, a
                     ' cosine argument outside [−1, 1] leaves the limits missing.
                     If .Range2 <= 0.666667 Then
-                        halfWidth = 2 * .Minimum * .Minimum - .Observations * zHalf
-                        halfWidth = halfWidth / .Minimum / .Minimum / (4 * .Observations - zHalf) * 2 * .Observations
+                        halfWidth = 2 * .Minimum * .Minimum - .Observations * zHalf * zHalf
+                        halfWidth = Math.Sqrt(halfWidth * 2 * .Observations / (4 * .Observations - zHalf * zHalf)) / .Minimum
                     Else
                         halfWidth = .Observations * .Observations - (.Observations * .Observations - .Minimum * .Minimum) * Math.Exp(zSquared / .Observations)
                         halfWidth = Math.Sqrt(Math.Abs(halfWidth)) / .Minimum
@@ -568,8 +568,8 @@ Module RoseCalculations
                         alphaComp = 1 - rose.CAlpha
                         kappaLower = .Observations * (1 - .Range2) / DistributionFunctions.TruncatedMean(alphaComp / 2, .Observations - 1)
                         kappaUpper = .Observations * (1 - .Range2) / DistributionFunctions.TruncatedMean(1 - alphaComp / 2, .Observations - 1)
-                        .EffectLimit.Lower = 1 + Math.Sqrt(1 + 3 * kappaLower) / (4 * kappaLower)
-                        .EffectLimit.Upper = 1 + Math.Sqrt(1 + 3 * kappaUpper) / (4 * kappaUpper)
+                        .EffectLimit.Lower = (1 + Math.Sqrt(1 + 3 * kappaLower)) / (4 * kappaLower)
+                        .EffectLimit.Upper = (1 + Math.Sqrt(1 + 3 * kappaUpper)) / (4 * kappaUpper)
                     Else
                         .EffectLimit.Lower = -1.7E+308
                         .EffectLimit.Upper = -1.7E+308
@@ -813,7 +813,7 @@ Module RoseCalculations
                         ' the two z values can be referred jointly to chi-square with 2 degrees of
                         ' freedom.
                         varCosAdj = (1 + a4) / 2 - a2 * a2 - covTerm / varCos * covTerm
-                        varSin = (a1 - a4) / 2 - (a1 - a3) * (a1 - a3) / (1 - a2)
+                        varSin = (1 - a4) / 2 - (a1 - a3) * (a1 - a3) / (1 - a2)
                         If varSin <> 0 And varCosAdj <> 0 Then
                             zCos = (sumCos2 - count * a2) / Math.Sqrt(Math.Abs(varCosAdj * count))
                             zSin = sumSin2 / Math.Sqrt(Math.Abs(varSin * count))
@@ -1192,7 +1192,7 @@ Module RoseCalculations
                 'Do for each petal
                 For pos = 1 To rose.NumPetals
                     'Get first radians for petal
-                    startAngle = petalData(1, pos).Radian - halfPetal - groupWidth
+                    startAngle = petalData(1, pos).Radian - halfPetal
                     'Do for each group
                     For grp = 1 To rose.NumGroups
                         radius = petalData(grp, pos).Count * radiusStep
