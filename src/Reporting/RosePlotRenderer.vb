@@ -900,6 +900,7 @@ Else
         For j = 1 To MaxGroup
             ReDim GroupData(NumValid)
             ReDim Weights(NumValid)
+            GroupCount = 0
             For i = 1 To NumValid
                 If AngleGroup(i) = j Then
                     GroupCount = GroupCount + 1
@@ -2117,6 +2118,8 @@ For i = 0 To PlotOut.NumMagnitudeCircles
         FS1.Bounds.X = X2 - my / 2
         FS1.Bounds.Y = Y2 - my / 2
 
+        If T1Br IsNot Nothing Then T1Br.Dispose()
+        If T1Pk IsNot Nothing Then T1Pk.Dispose()
         PlotRenderer3.CreateFillBrush(PlotFormFactory.PercentToAlpha(PlotOut.MagnitudeCircles.Group(0).Transparency), 1, FS1, T1Br)
 
         g.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.AntiAlias
@@ -2182,6 +2185,8 @@ For i = 1 To PlotOut.NumRadialAxes
     End Select
     ComputeRadialSegment(PlotOut, MyAng, Radius1, x1, y1, x2, y2)
 
+    If T1Br IsNot Nothing Then T1Br.Dispose()
+    If T1Pn IsNot Nothing Then T1Pn.Dispose()
     PlotRenderer3.CreateFillBrush(PlotFormFactory.PercentToAlpha(PlotOut.RadialAxesLine.Group(0).Transparency), 1, FS1, T1Br)
 
     g.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.AntiAlias
@@ -2262,6 +2267,8 @@ For i = 1 To RosePlotOut.ReferenceCircleNumMajorTicks
     End Select
     ComputeRadialPoint(RosePlotOut, MyAng, Radius1, GraphCenterX, GraphCenterY, X3, x1, y1)
     ComputeRadialPoint(RosePlotOut, MyAng, Radius1, GraphCenterX, GraphCenterY, X4, x2, y2)
+    If T1Br IsNot Nothing Then T1Br.Dispose()
+    If T1Pn IsNot Nothing Then T1Pn.Dispose()
     PlotRenderer3.CreateFillBrush(PlotFormFactory.PercentToAlpha(RosePlotOut.ReferenceCircleMajorTickmarkFormat.Transparency), 1, FS1, T1Br)
 
     g.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.AntiAlias
@@ -2339,6 +2346,8 @@ For i = 1 To RosePlotOut.ReferenceCircleNumMajorTicks
         End Select
         ComputeRadialPoint(RosePlotOut, MyAng, Radius1, GraphCenterX, GraphCenterY, Xtra1, x1, y1)
         ComputeRadialPoint(RosePlotOut, MyAng, Radius1, GraphCenterX, GraphCenterY, Xtra2, x2, y2)
+        If T1Br IsNot Nothing Then T1Br.Dispose()
+        If T1Pn IsNot Nothing Then T1Pn.Dispose()
         PlotRenderer3.CreateFillBrush(PlotFormFactory.PercentToAlpha(RosePlotOut.ReferenceCircleMinorTickmarkFormat.Transparency), 1, FS1, T1Br)
 
         g.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.AntiAlias
@@ -2904,7 +2913,7 @@ Radius1 = RadiusFactor * Math.Abs(PlotOut.MeanLineRadius)
 If Radius1 <= 0 Then Exit Sub
 Radius2 = Radius1 + Radius1
 X3 = X1 - Radius1
-Y3 = X2 - Radius1
+Y3 = Y1 - Radius1
 FS1.Bounds.Height = Radius2 + my
 FS1.Bounds.Width = Radius2 + my
 FS1.Bounds.X = X3 - my / 2
