@@ -137,7 +137,7 @@ Namespace Reporting
                     End With
                 Next
             Else
-                _sheet.SetActiveCell(_clickedRanges(1).Row, _clickedRanges(1).Column)
+                If _clickedCount > 0 Then _sheet.SetActiveCell(_clickedRanges(1).Row, _clickedRanges(1).Column)
                 _sheet.Models.Selection.ClearSelection()
                 For j As Integer = 1 To _clickedCount
                     With _clickedRanges(j)
