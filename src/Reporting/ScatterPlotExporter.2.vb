@@ -155,6 +155,8 @@ Partial Friend NotInheritable Class ScatterPlotExporter
 		' closing notes and the settings report are written.
 		If SampleCount > 1 And ComponentCount > 1 Then
 			LoadPlotData()
+			' Fewer than two active rows leave the analysis arrays unallocated: only the closing notes follow.
+			If RowCount < 2 Then GoTo L3
 			ChartHelpers.PollForCancel()
 			' OutputMode selects which grid WriteDataGrid writes, so it must be set before each
 			' call.
@@ -198,6 +200,7 @@ Partial Friend NotInheritable Class ScatterPlotExporter
 					AutoReportModule.SyncState(ScoreTableSlot, StringTable.ReadString(946027), 36, 56, 10, GroupDescriptions, PlotCountA, ResourceStrings, RulerDefinitions, SectionList, ReportFormat)
 				End If
 			End If
+L3:
 		End If
 		StyleMapper.AppendLine(ParentPanel.RichTextBox_Notes, ResourceStrings(33))
 		AutoReportModule.ReadSectionList(MarkerSize, PlotCountA, SectionList, ResourceStrings)

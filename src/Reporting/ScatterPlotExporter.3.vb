@@ -367,6 +367,8 @@ Partial Friend NotInheritable Class ScatterPlotExporter
 
       ChartHelpers.PollForCancel()
 
+      If RowCount < 2 Or ComponentCount < 2 Then Exit Sub
+
       ' Row 0 collects column totals and column 0 collects row totals, in both the count table and
       ' the proportion table. For example, a count of 4 with ScaleTotal 40 becomes 0.1.
       For RowIndex = 1 To RowCount
