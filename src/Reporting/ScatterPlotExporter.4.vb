@@ -14,10 +14,12 @@ Namespace Reporting
                     ' Adds the squared chi-square distance of the row from the centroid, (p -
                     ' r*c)^2 / (r^2 * c). With p = 0.15, r = 0.2 and c = 0.5, a cell adds 0.0025 /
                     ' 0.02 = 0.125.
+                    If CorrespondenceMatrix(RowIndex, 0) > 0 Then
                     RowDistances(RowIndex) += (CorrespondenceMatrix(RowIndex, ColumnIndex) - CorrespondenceMatrix(RowIndex, 0) * CorrespondenceMatrix(0, ColumnIndex)) ^ 2 / (CorrespondenceMatrix(RowIndex, 0) * CorrespondenceMatrix(RowIndex, 0) * CorrespondenceMatrix(0, ColumnIndex))
                     ' Uses the same term divided by r * c^2 instead, giving each column's
                     ' distance.
                     ColumnMasses(ColumnIndex) += (CorrespondenceMatrix(RowIndex, ColumnIndex) - CorrespondenceMatrix(RowIndex, 0) * CorrespondenceMatrix(0, ColumnIndex)) ^ 2 / (CorrespondenceMatrix(RowIndex, 0) * CorrespondenceMatrix(0, ColumnIndex) * CorrespondenceMatrix(0, ColumnIndex))
+                    End If
                 Next
             Next
             ChartHelpers.PollForCancel()
