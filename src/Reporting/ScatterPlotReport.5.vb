@@ -47,7 +47,7 @@ Partial Friend NotInheritable Class ScatterPlotReport
                     RunningSum = RunningSum + DataValues(FactorsB(GroupIndex).Var.VarNo) * Series(ActiveSeriesIndex).Quartiles(CurrentRow)
                 Next
                 ComputedValues(ItemIndex) = RunningSum
-                If Not IsDBNull(OriginalValues(ItemIndex)) Then
+                If Not IsDBNull(OriginalValues(ItemIndex)) AndAlso OriginalValues(ItemIndex) <> -1.7E+308 Then
                     ' The residual is set only when the actual value is present.
                     ResidualValues(ItemIndex) = OriginalValues(ItemIndex) - RunningSum
                     ' FittedValues holds residuals packed into 1..PositiveCount with no gaps,
@@ -119,11 +119,12 @@ Partial Friend NotInheritable Class ScatterPlotReport
         SumXY = ColumnSums(FirstIndex) * Series(ActiveSeriesIndex).Lowest
         StdError = ColumnSums(FirstIndex) - SumXY
         ObservationCount = SampleSize
-        ' Residual degrees of freedom. When negative, every derived statistic is printed as the
+        ' Residual degrees of freedom. When zero or negative, every derived statistic is printed as the
         ' missing sentinel.
         DenominatorValue = TotalCount - FirstIndex
-        If DenominatorValue < 0 Then
+        If DenominatorValue <= 0 Then
             DenominatorValue = -1.7E+308
+            MeanValue = -1.7E+308
             SlopeRatio = -1.7E+308
             SqrtSlope = -1.7E+308
             SlopeValue = -1.7E+308
