@@ -196,7 +196,7 @@ Namespace Reporting
                             End If
                         Next
                         If SkipFlag = 0 Then
-                            LastRowIndex = LastRowIndex + 1
+                            LastRowIndex = SelectedCount
                         End If
                     End If
                 End If

@@ -89,7 +89,7 @@ Namespace Reporting
                             End If
                         Next
                         If MissingFlag = 0 Then
-                            EmptyCount += 1
+                            EmptyCount = PlotCount
                         End If
                     End If
                 End If
@@ -136,7 +136,7 @@ Namespace Reporting
                     End If
                 Next
                 ObservedValues(ItemCursor) = CellValues(FactorsB(VariableCount).Var.VarNo)
-                ' Stays at -1.7E+308 when a predictor is missing or the response is DBNull, and is
+                ' Stays at -1.7E+308 when a predictor is missing or the response is DBNull or blank, and is
                 ' stored and printed as such.
                 Residuals(ItemCursor) = -1.7E+308
                 If MissingFlag = 0 Then
@@ -148,7 +148,7 @@ Namespace Reporting
                         PredictedValue = PredictedValue + CellValues(FactorsB(SortKey).Var.VarNo) * Records(CurrentFactor).Quartiles(InnerIndex)
                     Next
                     PredictedValues(ItemCursor) = PredictedValue
-                    If Not IsDBNull(ObservedValues(ItemCursor)) Then
+                    If Not IsDBNull(ObservedValues(ItemCursor)) AndAlso ObservedValues(ItemCursor) <> -1.7E+308 Then
                         Residuals(ItemCursor) = ObservedValues(ItemCursor) - PredictedValue
                         ResidualCount += 1
                         ' ResidualValues holds only real residuals, packed from 1 to
