@@ -863,7 +863,7 @@ Namespace Reporting
                     commands(130) = layout.BuildHeadingPanel(StringTable.ReadString(580513), 0, 0, 0)
                     commands(134) = layout.BuildCheckBox(StringTable.ReadString(580590), 0, 1361, 0, "", 0, 0)
                     commands(135) = layout.BuildCheckBox(StringTable.ReadString(14010), 0, 1361, 0, "", 0, 0)
-                    ReportPages.BuildSection(136, 137, 138, 139, 140, 120, 142, 143, 144, 145, 146, 147, 148, commands, layout, False, False)
+                    ReportPages.BuildSection(136, 137, 138, 139, 140, 141, 142, 143, 144, 145, 146, 147, 148, commands, layout, False, False)
 
                 Case 6
                     caption = StringTable.ReadString(580629)
