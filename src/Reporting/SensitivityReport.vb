@@ -289,7 +289,6 @@ L2:
                                         Case 3
                                             numEqual = numEqual + 1
                                     End Select
-                                    If constraintType = 0 Then numObjectives = 1
                                     rows(numRows).RowNumber = obs
                                     rows(numRows).Rhs = rhsValue
                                     ' Missing coefficients stay 0 from the ReDim.
