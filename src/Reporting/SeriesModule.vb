@@ -100,7 +100,7 @@ Namespace Reporting
 
 			'Create remaining numbers such that any two consecutive numbers differ by the step,
 			'except possibly for the last two
-			For j = 1 To maxCount
+			For j = 1 To Integer.MaxValue
 				current = SpecialFunctions.AddValues(current, increment)
 				count = count + 1
 
@@ -235,7 +235,7 @@ Namespace Reporting
 			Dim result As Object
 			' For example, with "ab:cd" and ":" this is 5 - 1 - 2 = 2, which gives "cd". Only the
 			' first marker counts.
-			Dim remainingLength As Integer = text.Length - marker.Length - markerPosition
+			Dim remainingLength As Integer = If(markerPosition < 0, 0, text.Length - marker.Length - markerPosition)
 			If remainingLength > 0 Then
 				If Right(text, remainingLength) = emptyValue Then
 					result = ""
