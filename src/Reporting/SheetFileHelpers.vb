@@ -268,7 +268,7 @@ Module SheetFileHelpers
             ch = Left(text, lastPos - 1)
             ' Example: delimiters at 3 and 8 give Left(text, 7), then its last 4 characters, which
             ' are characters 4 to 7.
-            ch = Right(ch, lastPos - firstPos - 1)
+            ch = Right(ch, Math.Max(0, lastPos - firstPos - 1))
             ' Longer names are cut to 25 characters and a marker is appended.
             If Len(ch) > 25 Then
                 ch = Left(ch, 25) & StringTable.ReadString(526554)
