@@ -412,10 +412,10 @@ Module SmoothingModel
                 End If
                 If iterations >= maxIterations Then
                     'too many iterations
-                    alpha = simplex(1, 1)
-                    If parameterCount >= 2 Then beta = simplex(1, 2)
+                    alpha = simplex(best, 1)
+                    If parameterCount >= 2 Then beta = simplex(best, 2)
                     If parameterCount >= 3 Then
-                        gamma = simplex(1, 3)
+                        gamma = simplex(best, 3)
                     End If
                     Exit Sub
                 End If
