@@ -1219,15 +1219,15 @@ Module SpecParser
         gav(v_ElementCount) = av_Element(v_ElementCount)
 
         ReDim gT(v_ElementCount)
-        ' gT(0) is set to a nonzero value so that the gT(gn - 1) test lets the first interior zero
-        ' through.
+        ' gT(0) is set to a nonzero value. A zero is stored only when the last stored entry, gT(gn),
+        ' is nonzero, so each run gets one zero marker.
         gT(0) = 1
         gT(1) = gav(1)
         gn = 1
 
         For vi_0 = 2 To v_ElementCount - 1
             If gav(vi_0) = 0 Then
-                If gT(gn - 1) <> 0 Then
+                If gT(gn) <> 0 Then
                     gn = gn + 1
                     gT(gn) = gav(vi_0)
                 End If
