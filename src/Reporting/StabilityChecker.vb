@@ -38,7 +38,7 @@ Module StabilityChecker
         End If
 
         If Abs(Beta(Order)) >= 1 Then
-            OrderOut = 0
+            OrderOut = 1
             Exit Sub
         End If
 
