@@ -25,8 +25,10 @@ Namespace Reporting
 
             GlobalSettings.CurrentUserInfo.BaseDpiX = 120.0F
             GlobalSettings.CurrentUserInfo.BaseDpiY = 120.0F
-            GlobalSettings.CurrentUserInfo.DpiX = AppHost.Forms.GetPanelForm().CreateGraphics().DpiX
-            GlobalSettings.CurrentUserInfo.DpiY = AppHost.Forms.GetPanelForm().CreateGraphics().DpiY
+            Using panelGraphics As System.Drawing.Graphics = AppHost.Forms.GetPanelForm().CreateGraphics()
+                GlobalSettings.CurrentUserInfo.DpiX = panelGraphics.DpiX
+                GlobalSettings.CurrentUserInfo.DpiY = panelGraphics.DpiY
+            End Using
             ' The screen's units per inch, by which ChartHelpers turns measured pixels into inches and twips.
             GlobalSettings.CurrentUserInfo.ScreenTwipsPerInchX = GlobalSettings.CurrentUserInfo.DpiX
             GlobalSettings.CurrentUserInfo.ScreenTwipsPerInchY = GlobalSettings.CurrentUserInfo.DpiY
