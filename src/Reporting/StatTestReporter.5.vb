@@ -115,7 +115,7 @@ Partial Module StatTestReporter
                                 MinDelta(i) = 0.0
                             End If
                         Else
-                            MinDelta(j) = -1.7E+308
+                            MinDelta(i) = -1.7E+308
                         End If
                     End If
                 Next j
