@@ -293,7 +293,7 @@ Partial Module StatTestReporter
                 Else
                     '===Two sided ===
                     If _probTables.DFerror > _probTables.DFErrorMax Then
-                        baseZ = DistributionFunctions.NormalQuantile(probability)
+                        baseZ = DistributionFunctions.NormalQuantile(0.5 + 0.5 * probability)
                         adjustedZ = DistributionFunctions.NormalQuantile(1.0# - 0.5 * (1.0# - probability) / comparisons)
                     Else
                         ' ComputeAbsQuantile halves this two-sided tail.
