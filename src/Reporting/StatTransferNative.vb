@@ -447,11 +447,13 @@ ErrorHandler:
             WritePadding(rec, row)
         End If
         Dim position As Integer = rowStart + (varNo - 1) * rec.Priority
-        ' Numbers and dates are stored as given. Numeric text stays text and is converted only
+        ' Numbers are stored as Double and dates as given. Numeric text stays text and is converted only
         ' when read back. Empty text and every other type, Nothing included, become
         ' GlobalSettings.EmptyValue.
         Select Case VarType(cellValue)
-            Case VariantType.Short, VariantType.Integer, VariantType.Single, VariantType.Double, VariantType.Date, VariantType.Long
+            Case VariantType.Short, VariantType.Integer, VariantType.Single, VariantType.Long
+                FilePutObject(rec.Cost, CDbl(cellValue), rowStart + (varNo - 1) * rec.Priority)
+            Case VariantType.Double, VariantType.Date
                 FilePutObject(rec.Cost, cellValue, rowStart + (varNo - 1) * rec.Priority)
             Case VariantType.String
                 If IsNumeric(cellValue) Then
@@ -684,7 +686,7 @@ ErrorHandler:
                             readState = 0
                         Else
                             vals(n).IsMissing = False
-                            readState = 1
+                            readState = 2
                         End If
                     End If
                 Case Else
@@ -856,12 +858,14 @@ ErrorHandler:
     End Sub
 
     ''' <summary>
-    ''' The True flag only affects GetPreamble. GetBytes adds no byte-order mark and no terminating
-    ''' zero byte.
+    ''' The True flag only affects GetPreamble. GetBytes adds no byte-order mark; the terminating
+    ''' zero byte the library's C strings need is added here.
     ''' </summary>
     Friend Function GetUtf8Bytes(ByVal s As String) As Byte()
         Dim encoder As New UTF8Encoding(True)
-        Return encoder.GetBytes(s)
+        Dim strBytes As Byte() = encoder.GetBytes(s)
+        ReDim Preserve strBytes(strBytes.Length)
+        Return strBytes
     End Function
 
     ''' <summary>
