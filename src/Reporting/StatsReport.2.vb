@@ -162,7 +162,7 @@ Partial Friend NotInheritable Class StatsReport
       ' Positions from _unusedCounter to _caseCount must hold more than _lastIndex cases. For
       ' example, with 100 cases and _lastIndex 5, the first complete case must be at position 95
       ' or earlier.
-      If _unusedCounter > _caseCount - _lastIndex Then
+      If _unusedCounter = 0 OrElse _unusedCounter > _caseCount - _lastIndex Then
          _errorText = _messages(44)
          Exit Sub
       End If
