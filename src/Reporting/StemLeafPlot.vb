@@ -78,13 +78,13 @@ Namespace Reporting
             Next i
 
             ' Hinge depth: Int((n+1)/2 + 1) / 2. For n = 11 this is 3.5, so the lower hinge is
-            ' (y(3)+y(4))/2. CInt(3.5) = 4 differs from cutPos 3, so the upper value averages y(9)
+            ' (y(3)+y(4))/2. Rounded up, 3.5 gives 4, which differs from cutPos 3, so the upper value averages y(9)
             ' and y(8). For n = 10, half is 3 and both values are single points, y(3) and y(8).
             half = Int((count + 1) / 2.0F + 1.0F) / 2.0F
             cutPos = CInt(Int(half))
 
             w = (y(CInt(Int(half))) + y(CInt(Int(half + 0.5)))) / 2
-            halfRound = CInt(half)
+            halfRound = CInt(Int(half + 0.5))
 
             extt = y(count - cutPos + 1)
             If cutPos <> halfRound Then
@@ -670,7 +670,7 @@ Namespace Reporting
             cutPos = CInt(Int(half))
 
             w = (y(CInt(Int(half))) + y(CInt(Int(half + 0.5)))) / 2
-            halfRound = CInt(half)
+            halfRound = CInt(Int(half + 0.5))
 
             extt = y(count - cutPos + 1)
             If cutPos <> halfRound Then
