@@ -68,7 +68,7 @@ Friend Module StyleMapper
             Dim lines(0) As String
             Dim previousPrefix As String = ""
             state.Text = Replace(state.Text, $"{vbCrLf}{vbLf}", vbLf)
-            state.Text = Replace(state.Text, vbLf, vbLf)
+            state.Text = Replace(state.Text, vbCrLf, vbLf)
             Dim lineCount As Integer = SeriesModule.SplitByAnyChar(state.Text, vbLf, lines)
             ' Segments are 1-based and slot 0 is never used. There can be at most one segment per
             ' line, and the array is trimmed to SegmentCount after the loop.
@@ -108,10 +108,10 @@ Friend Module StyleMapper
             Next
             ReDim Preserve state.Segments(state.SegmentCount)
             For i As Integer = 1 To state.SegmentCount
-                Do While Strings.Left(state.Segments(i).Text, 4) = vbLf & vbLf
+                Do While Strings.Left(state.Segments(i).Text, 2) = vbLf & vbLf
                     state.Segments(i).Text = Strings.Right(state.Segments(i).Text, Len(state.Segments(i).Text) - 2)
                 Loop
-                Do While Strings.Right(state.Segments(i).Text, 4) = vbLf & vbLf
+                Do While Strings.Right(state.Segments(i).Text, 2) = vbLf & vbLf
                     state.Segments(i).Text = Strings.Left(state.Segments(i).Text, Len(state.Segments(i).Text) - 2)
                 Loop
             Next
@@ -411,7 +411,7 @@ Friend Module StyleMapper
             partCount = SeriesModule.SplitByAnyChar(variableName, "_", parts)
             If partCount < 2 Then Exit Do
             If Not IsNumeric(parts(2)) Then Exit Do
-            Dim variable As String = marker
+            Dim variable As String = marker & parts(1)
             For i As Integer = 2 To partCount
                 variable &= "_" & parts(i)
             Next
@@ -485,8 +485,8 @@ Friend Module StyleMapper
         Dim tagName As String
         Dim closingTag As String
         Dim nameLength As Integer
-        Dim source As String = Replace(box.Text, "<", "<CSV>")  ' Find the text to parse
-        source = Replace(source, ">", "<CSV>")
+        Dim source As String = Replace(box.Text, "<", "_")  ' Find the text to parse
+        source = Replace(source, ">", "_")
         source &= line
         nameLength = 0
         ' Line feeds become "_" of the same length, so the offsets found here stay valid in the
@@ -508,7 +508,7 @@ Friend Module StyleMapper
                 tagName = Mid(source, openPos + 1, nameLength)
                 openTag = "<" & tagName & ">"
                 closingTag = vbLf & "</" & tagName & ">"
-                If InStr(source, closingTag) = 0 Then Exit Do  ' Syntax error if start is not equal end
+                If InStr(source, Replace(closingTag, vbLf, "_")) = 0 Then Exit Do  ' Syntax error if start is not equal end
                 table.Count += 1
                 ReDim Preserve table.StartIndexes(table.Count)
                 ReDim Preserve table.EndIndexes(table.Count)
@@ -520,7 +520,7 @@ Friend Module StyleMapper
                 ' is inserted at the end of the box, so these offsets match where its characters
                 ' land.
                 table.StartIndexes(table.Count) = InStr(source, openTag)
-                table.EndIndexes(table.Count) = InStr(source, closingTag)
+                table.EndIndexes(table.Count) = InStr(source, Replace(closingTag, vbLf, "_"))
                 If table.StartIndexes(table.Count) > 0 And table.EndIndexes(table.Count) > 0 Then
                     ' Only the first occurrence of each tag pair is removed. The line is ByRef, so
                     ' the caller inserts the stripped text.
@@ -559,6 +559,7 @@ Friend Module StyleMapper
                 For u As Integer = 1 To partCount
                     ' Markers are matched case-insensitively.
                     part = UCase(parts(u))
+                    If u < partCount AndAlso Not (part = "B" Or part = "U" Or part = "I") Then part &= "_" & UCase(parts(u + 1))
                     Select Case part
                         Case "B"
                             hasStyle = True
