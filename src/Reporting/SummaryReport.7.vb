@@ -103,7 +103,7 @@ Partial Friend NotInheritable Class SummaryReport
                 _rowFields(9) = ""
             End If
             _rowFields(10) = ListSamples.FormatNumberValue(_resultRows(tier).CumulativeLow, _noValueText)
-            If _resultRows(tier).CumulativeHigh <> -1.7E+308 Then
+            If _resultRows(tier).CumulativeLow <> -1.7E+308 Then
                 _rowFields(11) = If(_resultRows(tier).CumulativeLow < _referenceValue, StringTable.ReadString(202321), StringTable.ReadString(202328))
             Else
                 _rowFields(11) = ""
