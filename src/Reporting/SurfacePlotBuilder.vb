@@ -118,7 +118,7 @@ Namespace Reporting
                 P.SurfaceLine = CType(SurfaceLine.Clone, LineGroupsStructure)
                 P.SurfaceLineColorFromGradient = SurfaceLineColorFromGradient
 
-                P.DataSymbols = DataSymbols
+                P.DataSymbols = CType(DataSymbols.Clone, SymbolGroupsStructure)
                 P.ShowContourProjection = ShowContourProjection
 
                 P.ContourProjectionType = ContourProjectionType
@@ -908,6 +908,7 @@ Namespace Reporting
             ' the text is short.
             SS.PlotSubType = CType(PlotSubType, _PlotSubType)
             Dim NC As New Nevron.Chart.WinForm.NChartControl
+            Try
             SS.LoadFromText(InString)
             BuildSurfacePlot(SP3D, SS, NC)
             ChartBuilder.FitChartToContent(SS.PlotData, SS.Legend, SS.PlotWidth, SS.PlotHeight, NC, True)
@@ -928,6 +929,9 @@ Namespace Reporting
             End If
             NC.ImageExporter.SaveToFile(SP3D.PlotParams.MetaFileName, New Nevron.GraphicsCore.NSize(width, height), _
                                         New Nevron.GraphicsCore.NResolution(Xdpi, Ydpi), New Nevron.GraphicsCore.NPngImageFormat)
+            Finally
+                NC.Dispose()
+            End Try
 
         End Sub
 
@@ -972,6 +976,7 @@ Namespace Reporting
                         Dim j As Int32 = .Controller.Tools.Add(New Nevron.Chart.Windows.NTrackballTool)
                     End With
                     If Ct < MaxTries Then
+                        NC.ResumeLayout(False)
                         Continue Do
                     End If
 
@@ -1101,8 +1106,8 @@ Namespace Reporting
             e.Axis(4).Ref.DataMin = ZMi
 
             ReDim Preserve PA(N)
-            ' SampleCount is the number of accepted points, not NumRows. ZRange and SymbolDraw
-            ' both loop over this count.
+            ' SampleCount is the number of accepted points, not NumRows. ZRange loops over this
+            ' count; SymbolDraw tests every raw row against the axis ranges.
             e.PlotData.SampleCount = N
 
             e.PlotData.LogScale(e.PlotData.iX) = e.Axis(3).Scale
@@ -1416,7 +1421,7 @@ Namespace Reporting
 
                     N = True
 
-                    For i As Int32 = 1 To e.PlotData.SampleCount
+                    For i As Int32 = 1 To d.PlotParams.NumRows
                         ' N is reset for each point. Any coordinate outside its axis range drops
                         ' the point.
                         N = True
