@@ -208,9 +208,8 @@ Partial Friend NotInheritable Class TwoStageRegression
 		If _validCount > 0 And _weightSum > 0 Then
 			' On success _status is -1. Otherwise it stays 0 and _errorMessage is set.
 			_status = -1
-			' The array is trimmed to the sheet row number of the last complete row, not to the
-			' count of filtered rows.
-			_filteredCount = _lastValidRow
+			' The array is trimmed to the count of filtered rows.
+			_filteredCount = _model.NumRowsAfterFilter
 			ReDim Preserve _model.RowsAfterFilter(_filteredCount)
 
 		Else
