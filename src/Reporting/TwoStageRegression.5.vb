@@ -67,7 +67,7 @@ Namespace Reporting
                 ResErr = False
                 ' Any missing regressor drops the row entirely. It gets no output line and does
                 ' not count toward _linesOnPage.
-                For J = 2 To _model.NumXexVars + _model.NumVenVars
+                For J = 2 To _model.NumXexVars + _model.NumVenVars + _model.Intercept + 1
                     If _dataRow(_model.Vars(J).Var.VarNo) = -1.7E+308 Then ResErr = True
                     If IsDBNull(_dataRow(_model.Vars(J).Var.VarNo)) Then ResErr = True
                 Next J
