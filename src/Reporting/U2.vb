@@ -177,6 +177,7 @@ Namespace Reporting
 					SheetFileHelpers.PasteTextToRange(AppHost.ActiveDataFactory.GetActiveForm().Sheet, _rowRange, _rangeText, False)
 				End If
 			Else
+				AppHost.ActiveDataFactory.GetActiveForm()._autoRecalcFlag = False
 				Return False
 			End If
 			If _activeCell.Row.Index <= _observationCount - 1 Then FilterEvaluator.TryApplyRowChanges(_rowRange.Row + 1, _rowRange.Row + _rowRange.RowCount, _rowRange.Column + 1, _rowRange.Column + _rowRange.ColumnCount, False, True)
