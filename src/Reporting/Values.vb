@@ -246,6 +246,7 @@ Module Values
             ' Nothing paints nothing at all, because the base PaintCell is skipped too.
             If value Is Nothing Then Exit Sub
             Dim i As Integer = 0
+            Dim originalFormat As String = MyBase.FormatString
             ' Divides out the zoom so the width is compared with text measured at the unzoomed
             ' font.
             Dim cellwidth As Double = r.Width / zoomFactor
@@ -308,6 +309,7 @@ Module Values
             End If
 
             MyBase.PaintCell(g, r, appearance, value, isSelected, isLocked, zoomFactor)
+            MyBase.FormatString = originalFormat
         End Sub
 
         Public Overrides Property FormatString As String
