@@ -29,7 +29,7 @@ Module WeibullCalculations
                 State.Groups(GroupNum).Nxy = State.Groups(GroupNum).Nxy + 1
                 Row(I).Y = Row(I).Time - State.Groups(GroupNum).wPP.Threshold.Value
                 'Calculate Count in denominator (SumDenom)
-                If I + 1 < NRows Then
+                If I + 1 <= NRows Then
                     ' Censored rows at the same time as this failure count as removed before it.
                     ' Added stops the Else branch from adding their Count a second time.
                     If Row(I).Time = Row(I + 1).Time And Row(I + 1).Censor = 0 Then
