@@ -509,6 +509,7 @@ Module WeibullCalculator
 				' Left
 				.TMaxLCensor = -1.7E+308
 				.TMinLCensor = 1.7E+308
+				.TMin = 1.7E+308
 			End With
 		Next zj
 		
@@ -659,7 +660,7 @@ Module WeibullCalculator
 					' A right-censored row tied with this time is counted as passed before d is
 					' computed. Setting test = 1 stops that row adding its count a second time
 					' when the loop reaches it.
-					If i + 1 < iend AndAlso .Time = pRow(i + 1).Time And pRow(i + 1).Censor = 0 Then
+					If i + 1 <= iend AndAlso .Time = pRow(i + 1).Time AndAlso pRow(i + 1).Censor = 0 Then
 						' test for tied fail times
 						TieCount = TieCount + pRow(i + 1).Count
 						test = 1       ' tied times
@@ -822,7 +823,7 @@ Module WeibullCalculator
 		syy = 0
 		sxy = 0
 		Dim i As Integer
-		For i = 1 To ifin
+		For i = 1 To pSheet.Groups(pSheet.ColumnCount).N
 			With pRow(i)
 				If .Censor <> 0 And .Count > 0 Then
 					dumyes = dumyes + 1
@@ -936,7 +937,7 @@ Module WeibullCalculator
 
 			' LabelCount sets the population size. Each starting candidate is scored once.
 			For i = 1 To nlhsval
-				cs(i) = (sumP + sumen) / 2 + (TextBuilder.NextDouble() - 1) * rta
+				cs(i) = (sumP + sumen) / 2 + (2 * TextBuilder.NextDouble() - 1) * rta
 				If cs(i) >= slow Then
 					cs(i) = slow * TextBuilder.NextDouble()
 				End If
@@ -1001,6 +1002,7 @@ Module WeibullCalculator
 			Next ind1
 			pSheet.Groups(pSheet.ColumnCount).wPP.Threshold.Value = cs(rsqmaxind)
 			pSheet.Groups(pSheet.ColumnCount).wMLE.Threshold.Value = cs(rsqmaxind)
+			FitRegressionParms(pSheet, pRow)
 			Exit Sub
 		End If
 		' MLE
@@ -1039,7 +1041,7 @@ Module WeibullCalculator
 				pParms.Mean = threshold + 10 ^ (shape + scale * scale * 2.30258509299405 / 2)
 				pParms.median = threshold + 10 ^ shape
 				pParms.Mode = threshold + 10 ^ (shape - 2.30258509299405 * scale * scale)
-				pParms.Variance = pParms.Mean * pParms.Mean * (10 ^ (2.30258509299405 * scale * scale) - 1)
+				pParms.Variance = (pParms.Mean - threshold) * (pParms.Mean - threshold) * (10 ^ (2.30258509299405 * scale * scale) - 1)
 			Case 2
 				pParms.Mean = threshold + Math.Exp(shape + scale * scale / 2)
 				pParms.median = threshold + Math.Exp(shape)
