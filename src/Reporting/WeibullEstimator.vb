@@ -208,7 +208,7 @@ L1:
                 .Y = .Time
                 ' A following tied row with Censor = 0 is counted as passed before this row's
                 ' step.
-                If row + 1 < rowCount AndAlso (.Time = rows(row + 1).Time And rows(row + 1).Censor = 0) Then
+                If row + 1 <= rowCount AndAlso (.Time = rows(row + 1).Time And rows(row + 1).Censor = 0) Then
                     cumulative += rows(row + 1).Count
                     tied = 1
                 End If
