@@ -62,8 +62,8 @@ Module WeibullFitter
                     End If
                 Case 7 'LOGARITHMIC
                     zValue = (time - parms(1)) / parms(2)
-                    If zValue < 300.0# Then
-                        hazard = 1.0# / parms(2) / (1.0# + System.Math.Exp(zValue))
+                    If zValue > -300.0# Then
+                        hazard = 1.0# / parms(2) / (1.0# + System.Math.Exp(-zValue))
                     End If
                 Case Else
                     survival = 1.0#
@@ -599,7 +599,7 @@ Module WeibullFitter
                                                     Else
                                                         expTerm = System.Math.Exp(300.0#)
                                                     End If
-                                                    term = z - lnScale - expTerm - t
+                                                    term = z - lnScale - expTerm
                                                 End If
                                             End If
                                     End Select
@@ -647,7 +647,7 @@ Module WeibullFitter
                                             If z < 300.0# Then
                                                 term = -t - lnScale + z - 2.0# * System.Math.Log(1.0# + System.Math.Exp(z))
                                             Else
-                                                term = -lnScale + z - 2.0# * z
+                                                term = -t - lnScale + z - 2.0# * z
                                             End If
                                         Case 2
                                             term = DistributionFunctions.LogisticCdf(z)
@@ -887,7 +887,7 @@ Module WeibullFitter
                         Case 3
                             ' An interval row enters the mean at the midpoint of Time0 and Time,
                             ' less the threshold.
-                            If .Time0 > 0.0# Then
+                            If .Time0 > threshold Then
                                 midTime = (.Time + .Time0) / 2.0# - threshold
                                 Select Case state.Rank8
                                     Case 1 'LOG SCALE
@@ -966,7 +966,7 @@ Module WeibullFitter
                     ' Only free parameters are scattered around the moment estimate. The scale is
                     ' made non-negative because LogLikelihood returns the sentinel for a scale ≤
                     ' 0.
-                    population(idx, parm) = state.Groups(group).wMLE.B(1, parm) + (TextBuilder.NextDouble() - 1.0#) * spread
+                    population(idx, parm) = state.Groups(group).wMLE.B(1, parm) + (TextBuilder.NextDouble() - 0.5#) * spread
                     If parm = 2 Then
                         population(idx, parm) = System.Math.Abs(population(idx, parm))
                     End If
