@@ -31,7 +31,7 @@ Module WeibullFitter2
                 p.median = expon + Math.Pow(10.0, shape)
                 p.Mode = expon + Math.Pow(10.0, shape - 2.30258509299405 * scale * scale)
                 ' Uses p.Mean set just above in this case, so that assignment must come first.
-                p.Variance = p.Mean * p.Mean * (Math.Pow(10.0, 2.30258509299405 * scale * scale) - 1.0)
+                p.Variance = (p.Mean - expon) * (p.Mean - expon) * (Math.Pow(10.0, 2.30258509299405 * scale * scale) - 1.0)
             Case Else
                 p.Mean = expon + shape
                 p.median = expon + shape
@@ -234,7 +234,7 @@ Module WeibullFitter2
                         ' A censored row tied with this failure is moved into prior before the
                         ' increment, and skip stops it being counted again when the loop reaches
                         ' it. Only the single next row is examined.
-                        If s + 1 < rows AndAlso (.Time = p(s + 1).Time And p(s + 1).Censor = 0) Then
+                        If s + 1 <= rows AndAlso (.Time = p(s + 1).Time And p(s + 1).Censor = 0) Then
                             'A censored value equal to this failure time is counted before it.
                             prior += p(s + 1).Count
                             skip = 1
