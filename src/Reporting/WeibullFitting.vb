@@ -22,8 +22,8 @@ Module WeibullFitting
 				ReDim .Means(2)
 				ReDim .StdDevs(2)
 
-				Call InitializeBinCluster(rows(0).ClusterOne)
-				Call InitializeBinCluster(rows(0).ClusterTwo)
+				Call InitializeBinCluster(rows(index).ClusterOne)
+				Call InitializeBinCluster(rows(index).ClusterTwo)
 			End With
 		Next index
 	End Sub
@@ -227,7 +227,7 @@ Module WeibullFitting
 						' A suspension tied with this failure is counted in adjustment now.
 						' tiedFlag then makes its own row skip the count, so it is not added
 						' twice.
-						If row + 1 < rowCount Then
+						If row + 1 <= rowCount Then
 							' The tie check compares only against the next row, so rows must be
 							' sorted by time with failures ahead of suspensions at equal times.
 							If .Time = rows(row + 1).Time And rows(row + 1).Censor = 0 Then
@@ -842,9 +842,10 @@ Module WeibullFitting
 								.Reliability(index).Lower = reliabilityLower
 							End With
 						Else
-							' Only Value is set here; Lower and Upper keep the defaults from the
-							' ReDim.
+							' At or below the threshold, Value and both limits are 1.
 							.wMLE.Reliability(index).Value = 1
+							.wMLE.Reliability(index).Lower = 1
+							.wMLE.Reliability(index).Upper = 1
 						End If
 					Next index
 
@@ -1136,8 +1137,8 @@ FitFailed:
 							predicted += design(param1, obs) * model.B(param1)
 						Next param1
 
-						' Intervals whose upper response is not positive are left out.
-						If upperResponse(obs) > 0 Then
+						' Intervals whose lower or upper time is not positive are left out.
+						If times(obs) > 0 And upperTimes(obs) > 0 Then
 							midpoint = (response(obs) + upperResponse(obs)) / 2
 							totalSS += weights(obs) * (midpoint - meanResponse) ^ 2
 							errorSS += weights(obs) * (midpoint - predicted) ^ 2
