@@ -124,7 +124,7 @@ Namespace Reporting
 
             Dataset.ShowLegend = CInt(PanelObjects(36).V(0))
             Dataset.XMin = SpecialFunctions.ToDouble2(PanelObjects(37).V(0))
-            Dataset.ShowGrid = CInt(PanelObjects(36).V(0))
+            Dataset.ShowGrid = CInt(PanelObjects(38).V(0))
             Dataset.GroupCount = CInt(PanelObjects(6).V(0))
             ' The panel count is reduced by one. A panel value of 101 gives NumSurvivors 100.
             Parms.NumSurvivors = CInt(SpecialFunctions.ToDouble2(PanelObjects(17).V(0)) - 1.0)
