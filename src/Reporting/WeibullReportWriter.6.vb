@@ -66,8 +66,9 @@ Partial Friend NotInheritable Class WeibullReportWriter
 
                 ' Times are measured from the threshold, so only times past it get a fraction and
                 ' percentiles.
-                ShiftedValue = Dataset.Estimates(PointIndex) - .wPP.Threshold.Value
+                ShiftedValue = Dataset.Estimates(PointIndex) - .wMLE.Threshold.Value
                 BestValue = -1.7E+308
+                Fraction = 0
                 If ShiftedValue > 0 Then
 
                     'Calculate X1 from X
