@@ -146,7 +146,7 @@ Partial Friend NotInheritable Class ZinbAnalysis
 		ModelSetup2.BuildLabels(ZINBSum.Models(0).NoInt, ZINBSum.Models(0).YPos, ZINBSum.Models(0).NumNXVars, ZINBSum.Models(0))
 		' The prefix tells the terms of the two sub-models apart when they appear in the same
 		' report.
-		For i = 0 To ZINBSum.Models(0).NumXs
+		For i = 1 To ZINBSum.Models(0).NumXs
 			ZINBSum.Models(0).df(i).Label = StringTable.ReadString(1411887) & ZINBSum.Models(0).df(i).Label
 		Next i
 		ModelSetup2.BuildLabels(ZINBSum.Models(1).NoInt, ZINBSum.Models(1).YPos, ZINBSum.Models(1).NumNXVars, ZINBSum.Models(1))
