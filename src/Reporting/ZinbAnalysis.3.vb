@@ -156,8 +156,8 @@ Namespace Reporting
                 defRegSummary.Pearson = 0.0
 
                 Alpha = defSubModel.Beta(0)
-                ' Guards the division when alpha is 0. Theta is then 0, so PowTheta is 1 and the
-                ' NegBin zero probability is 1.
+                ' Guards the division when alpha is 0. PowTheta then takes its limit exp(mu), so
+                ' the NegBin zero probability is the Poisson exp(-mu).
                 If Alpha = 0.0 Then
                     theta = 0.0
                 Else
@@ -215,7 +215,7 @@ Namespace Reporting
                     AlphaSq = Alpha * Alpha
                     AlphaMu = Alpha * Mu
                     OnePlusAlphaMu = 1.0 + AlphaMu
-                    PowTheta = OnePlusAlphaMu ^ theta
+                    PowTheta = If(Alpha = 0.0, Exp(Mu), OnePlusAlphaMu ^ theta)
                     ProbZeroNB = 1.0 / PowTheta
                     ' Abs keeps Log defined. 1+alpha*mu stays positive while alpha is
                     ' non-negative.
@@ -276,7 +276,7 @@ Namespace Reporting
                         defSubModel.Grad(0) = defSubModel.Grad(0) + zdatNeg(I).Target * (OnePlusAlphaMu * LogOnePlusAlphaMu - AlphaMu) / (OnePlusAlphaMu * (MuInflate * PowTheta + 1.0) * AlphaSq)
 
                         'Find derivatives wrt the NegBin coefficients
-                        GradMuZero = -Mu * OnePlusAlphaMu ^ (-1.0 - theta) / (MuInflate + ProbZeroNB)
+                        GradMuZero = -Mu * ProbZeroNB / OnePlusAlphaMu / (MuInflate + ProbZeroNB)
                         HessMuNum = Mu * ((Mu - 1.0) * MuInflate * PowTheta - 1.0)
                         HessMuDen = (OnePlusAlphaMu * InflateTerm) ^ 2.0
                         HessMuZero = HessMuNum / HessMuDen
@@ -302,7 +302,7 @@ Namespace Reporting
                         Next J
 
                         'Cross derivatives of the two sets of coefficients
-                        CrossNum = Mu * MuInflate * OnePlusAlphaMu ^ (theta - 1.0)
+                        CrossNum = Mu * MuInflate * PowTheta / OnePlusAlphaMu
                         CrossZero = CrossNum / InflateTerm ^ 2.0
                         For J = 1 To RegNG
                             For K = 1 To RegNE
@@ -344,13 +344,13 @@ Namespace Reporting
                         SumFac = 0.0
                         SumLogTerms = 0.0
                         SumDiff = 0.0
-                        ' Runs y times and adds log(j+theta) for j = 0..y-1, which equals
+                        ' Runs y times and, unless alpha is 0, adds log(j+theta) for j = 0..y-1, which equals
                         ' lgamma(y+theta) - lgamma(theta). For example, y=3 and theta=2 give log 2
                         ' + log 3 + log 4. CInt rounds, so y is treated as a whole count.
                         For JX = 0 To CInt(IY - 1.0)
                             JJ = AlphaSq * JX + Alpha
                             SumFac = SumFac - 1.0 / JJ
-                            SumLogTerms = SumLogTerms + Log(JX + theta)
+                            If Alpha <> 0.0 Then SumLogTerms = SumLogTerms + Log(JX + theta)
                             SumDiff = SumDiff + (2.0 * Alpha * JX + 1.0) / (JJ * JJ)
                         Next JX
                         'Find summation of the log of the factorial of y
@@ -362,7 +362,7 @@ Namespace Reporting
                         ' Together with the SumLogTerms part and the -LLInflate term, this gives
                         ' log((1-p)*NB(y)), where the inflation probability is p =
                         ' exp(eta)/(1+exp(eta)).
-                        LLCountObs = LLCountObs + zdatNeg(I).Target * (IY * LgAlpha + IY * EtaCount - (IY + theta) * LogOnePlusAlphaMu - LgFact)
+                        LLCountObs = LLCountObs + zdatNeg(I).Target * (IY * LgAlpha + IY * EtaCount - IY * LogOnePlusAlphaMu - If(Alpha = 0.0, Mu, theta * LogOnePlusAlphaMu) - LgFact)
                         'Calculate Derivatives of the log-likelihood
                         'wrt the regression coeff.
                         defSubModel.Grad(0) = defSubModel.Grad(0) + zdatNeg(I).Target * (LogOnePlusAlphaMu / AlphaSq + SumFac + (IY - Mu) / (Alpha * OnePlusAlphaMu))
