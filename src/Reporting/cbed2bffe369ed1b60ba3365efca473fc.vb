@@ -265,12 +265,12 @@ End Structure
         P.T2Prob = T2Prob
 
         If T2MCCnt IsNot Nothing Then
-            P.T2MCCnt = T2MCCnt
+            P.T2MCCnt = CType(T2MCCnt.Clone, Double())
         End If
         P.T2MCSCnt = T2MCSCnt
         P.T2MCCCnt = T2MCCCnt
         If T2MCProb IsNot Nothing Then
-            P.T2MCProb = T2MCProb
+            P.T2MCProb = CType(T2MCProb.Clone, Double())
         End If
         P.T2MCSProb = T2MCSProb
         P.T2MCCProb = T2MCCProb
@@ -279,7 +279,9 @@ End Structure
         P.T2StarDF = T2StarDF
         P.T2StarProb = T2StarProb
 
-        P.V = V
+        If V IsNot Nothing Then
+            P.V = CType(V.Clone, T2VarType())
+        End If
         Clone = P
     End Function
     Public Diff() As Double
@@ -527,6 +529,18 @@ End Structure
         If Beta IsNot Nothing Then
             P.Beta = CType(Beta.Clone, Double())
         End If
+        If BetaOLS IsNot Nothing Then
+            P.BetaOLS = CType(BetaOLS.Clone, Double())
+        End If
+        If VCOLS IsNot Nothing Then
+            P.VCOLS = CType(VCOLS.Clone, Double(,))
+        End If
+        If XZXI IsNot Nothing Then
+            P.XZXI = CType(XZXI.Clone, Double(,))
+        End If
+        P.NumRowsTotal = NumRowsTotal
+        P.NumRowsAfterFilter = NumRowsAfterFilter
+        P.NumRowsNoMissing = NumRowsNoMissing
         If BetaStg1 IsNot Nothing Then
             P.BetaStg1 = CType(BetaStg1.Clone, Double(,))
         End If
@@ -839,6 +853,7 @@ Public Structure ChartData
         P.ColumnCount = ColumnCount
         P.Label29 = Label29
         P.Caption = Caption
+        P.Footer = Footer
         P.Notes = Notes
         If Names IsNot Nothing Then
             P.Names = CType(Names.Clone, String())
@@ -1019,6 +1034,7 @@ Public Structure ResidualStats
         P.Skew = Skew
         P.Kurtosis = Kurtosis
         P.Bias = Bias
+        P.Coverage = Coverage
         P.Quantile = Quantile
         P.Sigma = Sigma
         P.Tail = Tail
