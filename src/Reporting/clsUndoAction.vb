@@ -331,6 +331,7 @@ Namespace Reporting
                 Else
                     ' An invalid range stops the restore. Ranges processed before it stay
                     ' restored.
+                    AppHost.ActiveDataFactory.GetActiveForm()._autoRecalcFlag = False
                     Return False
                 End If
             Next r
