@@ -151,7 +151,7 @@ Partial Module CellClassifier
         Next c
         ' MergeUniqueValues also sorts rowValues in place.
         MergeUniqueValues(count, rowValues, valueInfo.DataType, valueInfo.ValOrder, mergedCount, merged)
-        For c = 1 To count
+        For c = 1 To mergedCount
             table(rowIndex, c) = merged(c)
         Next c
     End Sub
@@ -201,6 +201,10 @@ Partial Module CellClassifier
         ' Sorting puts empty strings first and groups duplicates next to each other, which the
         ' skip of repeated neighbours below depends on.
         ArraySorter.SortObjectsInPlace(dataType, count, values)
+        If Not IsNothing(valueOrder) Then
+            orderCount = valueOrder.GetUpperBound(0)
+            ReDim result(orderCount + count)
+        End If
         If count >= 1 Then
             If CStr(values(1)) = vbNullString Then
                 resultCount = resultCount + 1
@@ -209,8 +213,6 @@ Partial Module CellClassifier
         End If
         ' Insert valid values from the frequency order list in order
         If Not IsNothing(valueOrder) Then
-            orderCount = valueOrder.GetUpperBound(0)
-            ReDim result(orderCount + count)
             For p = 1 To orderCount
                 For q = 1 To count
                     If DuplicateChecker.ValuesEqual(dataType, values(q), valueOrder(p)) Then
