@@ -144,7 +144,7 @@ Friend NotInheritable Class RangeUndoAction
                     ProcDataHelpers.ApplyVarInfoField(AppEnums.SettingKey.Two, columnNumber, varInfo)
                     ProcDataHelpers.ApplyVarInfoField(AppEnums.SettingKey.Three, columnNumber, varInfo)
                 Case AppEnums.SettingKey.Six
-                    ProcDataHelpers.WriteCellValue(AppHost.ActiveDataFactory.GetActiveForm().GetActiveSheet(), 7, columnNumber, varInfo.Transform)
+                    ProcDataHelpers.WriteCellValue(sheet, 7, columnNumber, varInfo.Transform)
                 Case AppEnums.SettingKey.Four
                     ProcDataHelpers.ApplyVarInfoField(changedField, columnNumber, varInfo)
                 Case AppEnums.SettingKey.Five
