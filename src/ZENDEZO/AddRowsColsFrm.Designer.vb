@@ -94,7 +94,7 @@ Partial Class AddRowsColsFrm
         Me.RowsLabel.Name = "LabelNC1"
         Me.RowsLabel.Size = New System.Drawing.Size(374, 16)
         Me.RowsLabel.TabIndex = 4
-        Me.RowsLabel.Text = "How many columns would you like to add to the right of the current data?"
+        Me.RowsLabel.Text = "How many rows would you like to add at the end of the current data?"
         '
         'NumColsComboBox
         '
@@ -114,7 +114,7 @@ Partial Class AddRowsColsFrm
         Me.QuestionLabel.Name = "Label_Question"
         Me.QuestionLabel.Size = New System.Drawing.Size(394, 16)
         Me.QuestionLabel.TabIndex = 2
-        Me.QuestionLabel.Text = "How many rows would you like to add at the end of the current data?"
+        Me.QuestionLabel.Text = "How many columns would you like to add to the right of the current data?"
         '
         'ButtonsPanel
         '
