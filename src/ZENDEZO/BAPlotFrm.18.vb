@@ -482,7 +482,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		Dim CTA, CT As System.Windows.Forms.Control
 
 		For Each TPs In MainTabControl.TabPages
-			For Each CTA In TPs.Controls
+			For Each CTA In New System.Collections.ArrayList(TPs.Controls)
 				FooterBorderPanel.Controls.Add(CTA)
 			Next
 		Next

@@ -80,7 +80,7 @@ Partial Public NotInheritable Class CFPlotFrm
         ' Moves every tab page control into one host panel, where they are later stacked and shown
         ' one at a time.
         For Each tab In MainTabs.TabPages
-            For Each ctr In tab.Controls
+            For Each ctr In New System.Collections.ArrayList(tab.Controls)
                 FooterBorderPanel.Controls.Add(ctr)
             Next
         Next

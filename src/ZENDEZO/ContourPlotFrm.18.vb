@@ -343,7 +343,7 @@ Partial Public NotInheritable Class ContourPlotFrm
         Dim TP As TabPage
         Dim CTL As Control
         For Each TP In ContourTabControl.TabPages
-            For Each CTL In TP.Controls
+            For Each CTL In New System.Collections.ArrayList(TP.Controls)
                 SecondBlueBorderPanel.Controls.Add(CTL)
             Next
         Next

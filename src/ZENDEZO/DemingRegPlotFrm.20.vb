@@ -325,7 +325,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
         Dim c As Control
         ' Every tab page's controls are moved into the side panel.
         For Each ctl In MainTabControl.TabPages
-            For Each c In ctl.Controls
+            For Each c In New System.Collections.ArrayList(ctl.Controls)
                 SecondBlueBorderPanel.Controls.Add(c)
             Next c
         Next ctl

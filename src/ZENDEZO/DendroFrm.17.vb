@@ -358,7 +358,7 @@ Namespace ZENDEZO
             ' Tab page contents are moved into one panel, so switching tabs becomes bringing the
             ' panel with the matching number to the front.
             For Each t In MainTabs.TabPages
-                For Each TabCntl In t.Controls
+                For Each TabCntl In New System.Collections.ArrayList(t.Controls)
                     FooterBorderPanel.Controls.Add(TabCntl)
                 Next
             Next t

@@ -347,7 +347,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
 
 	Private Sub ArrangeControls()
 		For Each page As TabPage In MainTabControl.TabPages
-			For Each pageControl As Control In page.Controls
+			For Each pageControl As Control In New System.Collections.ArrayList(page.Controls)
 				BlueBorderPanelSecondary.Controls.Add(pageControl)
 			Next
 		Next

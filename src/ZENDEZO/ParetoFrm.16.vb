@@ -357,7 +357,7 @@ Partial Public NotInheritable Class ParetoFrm
 		Dim ctl As Control
 		
 		For Each TabPage In MainTabControl.TabPages
-			For Each ctl In TabPage.Controls
+			For Each ctl In New System.Collections.ArrayList(TabPage.Controls)
 				GetSidebarBorderPanel().Controls.Add(ctl)
 			Next ctl
 		Next TabPage

@@ -332,7 +332,7 @@ Partial Public NotInheritable Class PieChartFrm
     Private Sub MoveButtonsToPanel()
 
         For Each Tb As TabPage In Me.PageTabControl.TabPages
-            For Each ctr As Control In Tb.Controls
+            For Each ctr As Control In New System.Collections.ArrayList(Tb.Controls)
                 Me.BlueBorderPanel2.Controls.Add(ctr)
             Next
         Next

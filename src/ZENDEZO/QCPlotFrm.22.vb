@@ -11,7 +11,7 @@ Partial Public NotInheritable Class QCPlotFrm
     ''' </summary>
     Private Sub SetupButtonGroup()
         For Each tabpg As TabPage In MainTabControl.TabPages
-            For Each childctrl As Control In tabpg.Controls
+            For Each childctrl As Control In New System.Collections.ArrayList(tabpg.Controls)
                 SecondBlueBorderPanel.Controls.Add(childctrl)
             Next
         Next

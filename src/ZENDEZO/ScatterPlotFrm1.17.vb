@@ -371,7 +371,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 		' Moves every tab page control into BorderPanel2. After this the tab pages hold no
 		' controls, so LoadTexts must run first or its labels are never found.
 		For Each tpg In MainTabs.TabPages
-			For Each ctl In tpg.Controls
+			For Each ctl In New System.Collections.ArrayList(tpg.Controls)
 				GetBorderPanel2().Controls.Add(ctl)
 			Next
 		Next
