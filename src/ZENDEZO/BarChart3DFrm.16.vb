@@ -161,7 +161,9 @@ Partial Public NotInheritable Class BarChart3DFrm
 	Private Sub GatherButtons()
 		Dim C As Control
 		For Each TPage As TabPage In TabControl.TabPages
-			For Each C In TPage.Controls
+			Dim Cs(TPage.Controls.Count - 1) As Control
+			TPage.Controls.CopyTo(Cs, 0)
+			For Each C In Cs
 				GetPanelBlueBorder2().Controls.Add(C)
 			Next
 		Next
