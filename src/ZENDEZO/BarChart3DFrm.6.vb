@@ -339,10 +339,10 @@ Partial Public NotInheritable Class BarChart3DFrm
             Case Button12.Name
                 m = Chart.NumSyms
                 n = GetListBoxGroupLegend().SelectedIndex + 1
-                ' An n equal to NumSyms is the bottom row and is left alone. Any other n swaps
-                ' slots n and n + 1.
+                ' An n of 0 (no selection) or equal to NumSyms (the bottom row) is left alone.
+                ' Any other n swaps slots n and n + 1.
                 Select Case n
-                    Case m
+                    Case 0, m
                     Case Else
                         _isDirty = False
                         SpecialFunctions.SwapVar(Chart.Legend.GroupOrder(n), Chart.Legend.GroupOrder(n + 1))

@@ -475,7 +475,7 @@ Partial Public NotInheritable Class BarChartFrm
                     Select Case groupIndex2
                         ' The last group index equals Chart.NumSyms, so that entry cannot move
                         ' down and nothing is redrawn.
-                        Case numSyms
+                        Case 0, numSyms
                             redraw = False
                         Case Else
                             SpecialFunctions.Swap(Chart.Legend.GroupOrder(groupIndex2), Chart.Legend.GroupOrder(groupIndex2 + 1))

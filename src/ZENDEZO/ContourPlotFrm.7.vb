@@ -589,7 +589,7 @@ Partial Class ContourPlotFrm
                 CurrLegVtDown = CheckedList03().SelectedIndex + 1
                 ' The last position, NumSyms, cannot move down, and TF = False skips the redraw.
                 Select Case CurrLegVtDown
-                    Case NumSyms
+                    Case 0, NumSyms
                         TF = False
                     Case Else
                         Call SpecialFunctions.SwapValues(ContourPlot.Legend.GroupOrder(CurrLegVtDown), ContourPlot.Legend.GroupOrder(CurrLegVtDown + 1))

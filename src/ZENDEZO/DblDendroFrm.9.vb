@@ -747,7 +747,7 @@ Partial Public NotInheritable Class DblDendroFrm
                     Dim N As Integer = _dendroStructure.NumSyms
                     Dim M As Integer = GetCheckedListBox21().SelectedIndex + 1
                     Select Case M
-                        Case N
+                        Case 0, N
                             Changed = False
                         Case Else
                             SpecialFunctions.Swap(_dendroStructure.Legend.GroupOrder(M), _dendroStructure.Legend.GroupOrder(M + 1))

@@ -430,7 +430,7 @@ Namespace ZENDEZO
                         ' reselected, which is the 0-based row for position Ax + 1.
                         i = _dendro.NumSyms
                         Ax = CheckedListThird.SelectedIndex + 1
-                        If Ax = i Then
+                        If Ax = 0 Or Ax = i Then
                             DoIt = False
                         Else
                             SpecialFunctions.Swap(_dendro.Legend.GroupOrder(Ax), _dendro.Legend.GroupOrder(Ax + 1))

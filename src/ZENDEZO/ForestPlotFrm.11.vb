@@ -675,7 +675,7 @@ Partial Class ForestPlotFrm
                     x = PlotStructure.NumSyms
                     y = GetCheckedListBox18().SelectedIndex + 1
                     Select Case y
-                        Case x
+                        Case 0, x
                             OK = False
                         Case Else
                             SpecialFunctions.Swap(PlotStructure.Legend.GroupOrder(y), PlotStructure.Legend.GroupOrder(y + 1))

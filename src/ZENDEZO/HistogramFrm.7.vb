@@ -403,7 +403,7 @@ Partial Public Class HistogramFrm
 				Select Case WhichR
 					' The last group (WhichR = NumSyms) cannot move down, so the redraw is
 					' skipped.
-					Case NumSymb
+					Case 0, NumSymb
 						Dynamic_Renamed = False
 					Case Else
 						' Moves the row down one place. For example, SelectedIndex 2 gives WhichR

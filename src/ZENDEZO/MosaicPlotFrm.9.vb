@@ -439,7 +439,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
 					moveDownIndex = CheckedListBox2.SelectedIndex + 1
 					' The last position, NumSyms, cannot move down; nothing changes and no redraw
 					' is requested.
-					If moveDownIndex = symbolCount Then
+					If moveDownIndex = 0 Or moveDownIndex = symbolCount Then
 						ForRefresh = False
 					Else
 						Call SpecialFunctions.SwapValues(MosaicPlot.Legend.GroupOrder(moveDownIndex), MosaicPlot.Legend.GroupOrder(moveDownIndex + 1))

@@ -365,7 +365,7 @@ Partial Public NotInheritable Class ParetoFrm
                 Dim P As Integer = ParetoCheckedList03.SelectedIndex + 1
                 Select Case P
                     ' The last position (NumSyms) cannot move down, so the redraw is skipped.
-                    Case Last
+                    Case 0, Last
                         Skip = False
                     Case Else
                         ' Moving down swaps with the entry below. P is the moved entry's new

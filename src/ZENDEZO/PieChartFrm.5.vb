@@ -471,7 +471,7 @@ Namespace ZENDEZO
                         ' Moves the selected group down. At NumSyms it is already the last and
                         ' nothing changes or redraws.
                         Select Case GroupIndex
-                            Case NumSyms
+                            Case 0, NumSyms
                                 Redraw = False
                             Case Else
                                 ' Example: GroupIndex 2 swaps with 3 and then selects list row 2,

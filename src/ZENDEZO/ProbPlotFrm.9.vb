@@ -470,7 +470,7 @@ Partial Public NotInheritable Class ProbPlotFrm
                     Dim NumItems As Integer = _probPlot.NumSyms
                     Dim Element As Integer = LstGroups.SelectedIndex + 1
                     Select Case Element
-                        Case NumItems
+                        Case 0, NumItems
                             RedrawChart = False
                         Case Else
                             SpecialFunctions.SwapValues(_probPlot.Legend.GroupOrder(Element), _probPlot.Legend.GroupOrder(Element + 1))

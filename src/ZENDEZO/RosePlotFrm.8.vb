@@ -288,7 +288,7 @@ Namespace ZENDEZO
           Dim symbolCount As Integer = _rosePlot.NumSyms
           Dim position As Integer = GetCheckedList1().SelectedIndex + 1
           Select Case position
-            Case symbolCount : ok = False
+            Case 0, symbolCount : ok = False
             ' After swapping with the next entry, the moved group is at position + 1, which is row
             ' position in the 0-based list.
             Case Else : SpecialFunctions.Swap(_rosePlot.Legend.GroupOrder(position), _rosePlot.Legend.GroupOrder(position + 1)) : FillGroupList(position)
