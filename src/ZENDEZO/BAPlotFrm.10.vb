@@ -288,8 +288,11 @@ Partial Public NotInheritable Class BAPlotFrm
                 _plot.LoadFromString(FormatTextConverter.Unpacking(line))
 
                 _loadingFlag = 1
-                InitializeControls()
-                _loadingFlag = 0
+                Try
+                    InitializeControls()
+                Finally
+                    _loadingFlag = 0
+                End Try
 
                 StartBackgroundRender()
                 read.Close()

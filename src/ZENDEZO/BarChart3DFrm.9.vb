@@ -303,8 +303,11 @@ Partial Public NotInheritable Class BarChart3DFrm
                 Chart.LoadFromString(CInt(FormType), FormatTextConverter.String_(StringInData))
 
                 LoadStage = 1
-                BindSettingsToControls()
-                LoadStage = 0
+                Try
+                    BindSettingsToControls()
+                Finally
+                    LoadStage = 0
+                End Try
 
                 RenderChart(False)
 

@@ -343,9 +343,11 @@ Partial Public NotInheritable Class BarChartFrm
                 ' Controls are rebound from the loaded settings under _isLoading so that the new
                 ' values reach the form.
                 _isLoading = 1
-                BindControls()
-
-                _isLoading = 0
+                Try
+                    BindControls()
+                Finally
+                    _isLoading = 0
+                End Try
                 StartRedraw()
 
                 AStreamReader.Close()

@@ -257,8 +257,11 @@ Partial Public NotInheritable Class BoxPlotFrm
             ' same hold on the phase as in OnRedrawClick applies.
             Call _boxPlot.ChangeFromStructure(Me.CurrentFormType, Me.CurrentDataInputType, FormatTextConverter.DeserializeObject(s))
             Me._errBarPhase = 1
-            Call LoadSettingsIntoControls()
-            Me._errBarPhase = 0
+            Try
+               Call LoadSettingsIntoControls()
+            Finally
+               Me._errBarPhase = 0
+            End Try
             Call RunBackgroundUpdate()
             ' The reader is closed only after the template has been applied and the redraw has
             ' started.

@@ -225,8 +225,11 @@ Namespace ZENDEZO
                     _scatterPlot.PlotSubType = _plotInput.ScatterParms.PlotSubType
                     _scatterPlot.ParseDelimitedSpecAlt(Reporting.FormatTextConverter.FromFileText(Txt))
                     _isLoading = 1
-                    InitializeEventHandlers()
-                    _isLoading = 0
+                    Try
+                        InitializeEventHandlers()
+                    Finally
+                        _isLoading = 0
+                    End Try
                     StartBackgroundRedraw()
                     Str.Close()
                 End If

@@ -299,8 +299,11 @@ Partial Public NotInheritable Class ContourPlotFrm
                 ' file loads only if it was written by that same pair.
                 ContourPlot.ParseFromString(Reporting.FormatTextConverter.GetPref(PrefString))
                 _loadPhase = 1
-                InitializeContourControls()
-                _loadPhase = 0
+                Try
+                    InitializeContourControls()
+                Finally
+                    _loadPhase = 0
+                End Try
                 ' The preview is redrawn only after the controls reflect the loaded settings.
                 StartPlotWorker()
                 myStream.Close()

@@ -272,9 +272,11 @@ Partial Public NotInheritable Class DblDendroFrm
 				' FromStorageText reverses the ToStorageText used in SaveFileClick.
 				_dendroStructure.LoadFields(FormatTextConverter.FromStorageText(sInput))
 				_lineIndex = 1
-				LoadControlStates()
-
-				_lineIndex = 0
+				Try
+					LoadControlStates()
+				Finally
+					_lineIndex = 0
+				End Try
 				StartBackgroundWork()
 				myStream.Close()
 			End If

@@ -297,8 +297,11 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 				' The controls are refilled from the parsed settings, with the same loading marker
 				' used by the redraw handler.
 				_loadingDepth = 1
-				Call InitializeControls()
-				_loadingDepth = 0
+				Try
+					Call InitializeControls()
+				Finally
+					_loadingDepth = 0
+				End Try
 
 				CheckFormCode()
 

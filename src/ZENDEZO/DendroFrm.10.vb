@@ -168,8 +168,11 @@ Partial Public NotInheritable Class DendroFrm
                 Call _dendro.LoadFields(FormatTextConverter.DecodeText(FileText))
 
                 _dendroIndex3 = 1
-                Call InitializeDendroControls()
-                _dendroIndex3 = 0
+                Try
+                    Call InitializeDendroControls()
+                Finally
+                    _dendroIndex3 = 0
+                End Try
 
                 Call RunAnalysis()
                 TextFileReader.Close()

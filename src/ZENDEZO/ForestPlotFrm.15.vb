@@ -286,8 +286,11 @@ Partial Public NotInheritable Class ForestPlotFrm
                 PlotStructure.Deserialize(FormKind, FormatTextConverter.XMLStringtoXmlNode(XMLString))
 
                 _loadingState = 1
-                InitializeOptionPanels()
-                _loadingState = 0
+                Try
+                    InitializeOptionPanels()
+                Finally
+                    _loadingState = 0
+                End Try
 
                 StartRedraw()
 

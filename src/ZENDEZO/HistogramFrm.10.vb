@@ -171,8 +171,11 @@ Partial Public NotInheritable Class HistogramFrm
 
                 ' The controls are rebuilt from the loaded settings before the redraw.
                 _intSetting25 = 1
-                InitializeComponent()
-                _intSetting25 = 0
+                Try
+                    InitializeComponent()
+                Finally
+                    _intSetting25 = 0
+                End Try
                 StartBackgroundRedraw()
                 MyReader.Close()
             End If

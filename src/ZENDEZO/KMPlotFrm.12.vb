@@ -313,8 +313,11 @@ Partial Public NotInheritable Class KMPlotFrm
                 ' The controls are refilled from the newly read model before the redraw starts, so
                 ' the screen and the preview agree.
                 IsLoading = 1
-                InitializePlotOptions()
-                IsLoading = 0
+                Try
+                    InitializePlotOptions()
+                Finally
+                    IsLoading = 0
+                End Try
                 Me.StartBackgroundRedraw()
                 SW.Close()
 

@@ -286,8 +286,11 @@ Namespace ZENDEZO
 
           ' Controls are rebuilt from the loaded plot before the redraw.
           _frameCount = 1
-          InitializeControls()
-          _frameCount = 0
+          Try
+            InitializeControls()
+          Finally
+            _frameCount = 0
+          End Try
 
           RequestPlot()
           reader.Close()

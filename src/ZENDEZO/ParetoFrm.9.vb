@@ -209,8 +209,11 @@ Partial Public NotInheritable Class ParetoFrm
                 ' String_to_DT reverses the DT_to_String used by Save, so a saved file loads back.
                 _barChart.LoadFromParts(FormKind, FormatTextConverter.String_to_DT(sft))
                 _intValue16 = 1
-                LoadChartSettings()
-                _intValue16 = 0
+                Try
+                    LoadChartSettings()
+                Finally
+                    _intValue16 = 0
+                End Try
                 StartBackgroundRedraw()
                 tr.Close()
             End If

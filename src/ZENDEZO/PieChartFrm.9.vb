@@ -331,8 +331,11 @@ Namespace ZENDEZO
           ' from the new settings.
           _pieChart.Parse(FormatTextConverter.FromFileText(fileText))
           _loadPhase = 1
-          PopulateControls()
-          _loadPhase = 0
+          Try
+            PopulateControls()
+          Finally
+            _loadPhase = 0
+          End Try
           StartBackgroundRender()
           ' The reader is closed only after parsing, the rebuild and the start of the render.
           reader.Close()

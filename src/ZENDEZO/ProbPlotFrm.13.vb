@@ -277,8 +277,11 @@ Partial Public NotInheritable Class ProbPlotFrm
                 Call _probPlot.ParseFields(FormatTextConverter.MakeCleanArray(Strng))
 
                 _counter19 = 1
-                Call InitializeControls()
-                _counter19 = 0
+                Try
+                    Call InitializeControls()
+                Finally
+                    _counter19 = 0
+                End Try
 
                 StartBackgroundRedraw()
                 FileReader.Close()

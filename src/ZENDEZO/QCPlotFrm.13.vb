@@ -254,8 +254,11 @@ Partial Public Class QCPlotFrm
 				' show the loaded values.
 				Plot.ParseSettings(Reporting.FormatTextConverter.FromFileText(st))
 				_isLoading = 1
-				BindPlotSettingsControls()
-				_isLoading = 0
+				Try
+					BindPlotSettingsControls()
+				Finally
+					_isLoading = 0
+				End Try
 				'Repaint the chart
 				RunPlotWorker()
 				sa.Close()

@@ -266,8 +266,11 @@ Partial Public NotInheritable Class RosePlotFrm
                 ' on save.
                 _rosePlot.Parse(FormatTextConverter.UnblankINF(Buffer))
                 _counterP = 1
-                InitializeControls()
-                _counterP = 0
+                Try
+                    InitializeControls()
+                Finally
+                    _counterP = 0
+                End Try
                 StartPlotWorker()
                 reader.Close()
 

@@ -240,8 +240,11 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 				Plot.PlotSubType = _plotSettings.Params.PlotSubType
 				Plot.LoadSettings(FormatTextConverter.xSPLDeobFromBytes64(i))
 				_intValue23 = 1
-				EventLinks()
-				_intValue23 = 0
+				Try
+					EventLinks()
+				Finally
+					_intValue23 = 0
+				End Try
 				RedrawChart(False)
 				' The reader is closed only after the redraw, so an exception earlier leaves the
 				' file open.

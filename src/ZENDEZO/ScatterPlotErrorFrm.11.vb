@@ -254,8 +254,11 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                 ' the new values are in _scatterPlot.
                 _scatterPlot.LoadSettings(FormatTextConverter.StringToStream(Text))
                 _loadingFlag = 1
-                PopulateFormFromSettings()
-                _loadingFlag = 0
+                Try
+                    PopulateFormFromSettings()
+                Finally
+                    _loadingFlag = 0
+                End Try
                 StartRenderWorker()
                 Stream.Close()
             End If

@@ -245,9 +245,11 @@ Namespace ZENDEZO
 					' CharDataToStr reverses the StrToCharData conversion used when saving.
 					_scatterPlot.ParseDelimitedSpec(FormatTextConverter.CharDataToStr(parms))
 					_intFieldY = 1
-
-					InitializeControls()
-					_intFieldY = 0
+					Try
+						InitializeControls()
+					Finally
+						_intFieldY = 0
+					End Try
 
 					StartBackgroundRedraw()
 					MyStreamRead.Close()

@@ -233,8 +233,11 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 				SurfacePlot.LoadFromText(FormatTextConverter.FromFileFormat(InString))
 
 				_loadState = 1
-				InitializeSurfaceControls()
-				_loadState = 0
+				Try
+					InitializeSurfaceControls()
+				Finally
+					_loadState = 0
+				End Try
 				RefreshPlot(False)
 				FileReader.Close()
 			End If

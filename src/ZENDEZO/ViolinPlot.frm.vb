@@ -259,8 +259,11 @@ Partial Public NotInheritable Class ViolinPlotFrm
             ' Same suppression as in the refresh handler, while the loaded template is pushed into
             ' the controls.
             _errorBarDepth = 1
-            LoadSettingsIntoControls()
-            _errorBarDepth = 0
+            Try
+               LoadSettingsIntoControls()
+            Finally
+               _errorBarDepth = 0
+            End Try
 
             RunPlotWorker()
             'Close stream reader
