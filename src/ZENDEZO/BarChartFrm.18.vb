@@ -92,7 +92,7 @@ Partial Public NotInheritable Class BarChartFrm
 		Dim OldTab As TabPage
 
 		For Each OldTab In ReportTabs.TabPages
-			For Each PanelCtl In OldTab.Controls
+			For Each PanelCtl In New System.Collections.ArrayList(OldTab.Controls)
 				FooterBorderPanel.Controls.Add(PanelCtl)
 			Next
 		Next OldTab
