@@ -7,7 +7,8 @@
 ''' regression (procedure 153, RegressionReport7): its fit, and the residual statistics built from
 ''' each row's diagnostics. The life-data regression (procedure 263, LifeDataAnalyzer): a
 ''' lognormal fit of failure times on a predictor. The loess smooth of the regression and the
-''' scatter plots (CurveFitting.ComputeLoessValue, as they call it).
+''' scatter plots (CurveFitting.ComputeLoessValue, as they call it). The crossover run as procedure
+''' 417: its two one-sided tests' probabilities.
 ''' </summary>
 Public Class RegressionTests
 
@@ -64,6 +65,44 @@ Public Class RegressionTests
         Assert.Contains("4.26695793", report)
         Assert.Contains("AB6131.29099444", report)
         Assert.Contains("2.4494897427831840.07048399", report)
+    End Sub
+
+    <Fact>
+    Public Sub CrossoverEquivalenceReportsTheLargerOneSidedProbability()
+        ' The crossover data above run as procedure 417 with the two one-sided tests (slot 37):
+        ' limits -3 and 3 (slots 28 and 6, absolute as slot 7 is 0) around the difference
+        ' 15 - 13 = 2 with standard error 0.81649658 on 4 df give t = 5 / 0.81649658 =
+        ' 6.12372436 and -1 / 0.81649658 = -1.22474487, so P(T > 6.12372436) = 0.00180112 and
+        ' P(T < -1.22474487) = 0.14393207; the overall probability is the larger, 0.14393207.
+        Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
+        Dim data(,) As Double = {{10, 12, 1}, {12, 16, 1}, {14, 20, 1}, {12, 10, 2}, {14, 14, 2}, {16, 18, 2}}
+        For row As Integer = 0 To 5
+            For col As Integer = 0 To 2
+                grid.Sheet.SetValue(row, col, data(row, col))
+            Next
+        Next
+        ProcedureRun.OpenReportWindows()
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(200)
+        panel.PanelObjects(1).V(0) = "1"
+        panel.PanelObjects(2).V(0) = "2"
+        panel.PanelObjects(3).V(0) = "3"
+        panel.PanelObjects(4).V(0) = "AB"
+        panel.PanelObjects(5).V(0) = "BA"
+        panel.PanelObjects(6).V(0) = "3"
+        panel.PanelObjects(28).V(0) = "3"
+        panel.PanelObjects(8).V(0) = "95"
+        panel.PanelObjects(27).V(0) = "0.05"
+        panel.PanelObjects(37).V(0) = 1
+
+        Dim procId As Integer = 417
+        Dim newProc As New ReportBuilder9
+        newProc.LoadPanelSettings(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        ' The row's cells stand side by side: the difference, its standard error, the two
+        ' one-sided probabilities and the overall one.
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("0.8164965809277260.001801116304551920.1439320673633360.14393206736", report)
     End Sub
 
     <Fact>
