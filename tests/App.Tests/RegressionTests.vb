@@ -308,6 +308,19 @@ Public Class RegressionTests
     End Sub
 
     <Fact>
+    Public Sub ExactCorrelationLimitsOfANegativeCorrelationBracketIt()
+        ' r = -0.5 on 28 rows at alpha 0.05: Fisher's z gives tanh(-0.5493 -/+ 1.96 * 0.2) =
+        ' -0.7358 and -0.1560. The exact lower limit is searched in [-1, r] and the upper in
+        ' [r, 1], so they keep that order and lie near Fisher's.
+        Dim lower, upper, fisherLower, fisherUpper, t, p As Double
+        RegressionReport3.ComputeCorrelationBounds(28, -0.5, 0.05, lower, upper, fisherLower, fisherUpper, t, p, 0.00001, 0)
+        Assert.Equal(-0.7358, fisherLower, 3)
+        Assert.Equal(-0.156, fisherUpper, 3)
+        Assert.InRange(lower, -0.8, -0.68)
+        Assert.InRange(upper, -0.22, -0.1)
+    End Sub
+
+    <Fact>
     Public Sub LoessOfDegreeTwoFollowsAQuadraticExactly()
         ' y = x^2 on x = 1 to 7, all seven points in the neighbourhood and no robust passes: the
         ' weighted local quadratic passes through every point, so at x = 2.5 it gives 6.25.
