@@ -144,9 +144,9 @@ Friend NotInheritable Class XbarChartBuilder
         ReDim Fact(0 To 1)
         AutoReportModule.ResetDocumentState(h)
         h.Ptt.Title = TitleLines(1)
-        If Parms(1).ReportSubTitle > "" Then
+        If CStr(PanelObj(42).V(0)) > "" Then
             h.Ptt.Line2a = StringTable.ReadString(867704)
-            h.Ptt.Line2b = Parms(1).ReportSubTitle
+            h.Ptt.Line2b = CStr(PanelObj(42).V(0))
         End If
         h.Ptt.Line3a = ""
         h.Ptt.Line3b = ""
