@@ -832,9 +832,9 @@ Errorblock:
             ReDim ChartLabels(0 To Parms(1).obscount)
             ChartCount = 0
             For ObsIndex = 1 To Parms(1).obscount
-                ' Called with the observation index, so ChartRows.First and Last are compared
-                ' against positions in XCalcs.
-                If ValueFromChartRows(ObsIndex, Parms(1).ChartRows) = 1 Then
+                ' Called with the sheet row of each observation, so ChartRows.First and Last are
+                ' compared against row numbers.
+                If ValueFromChartRows(XCalcs(ObsIndex).Row, Parms(1).ChartRows) = 1 Then
                     ChartCount = ChartCount + 1
                     ChartPoints(ChartCount) = CType(XCalcs(ObsIndex).Clone(), ChartParameterTypes.Xbartype)
                     ChartLabels(ChartCount) = ColLabels(ObsIndex)
