@@ -95,4 +95,26 @@ Public Class DataWindowTests
         Assert.Equal(0, grd._columnSelection.RowCount)
     End Sub
 
+    ''' <summary>
+    ''' A factor read under power transform 7 (1/x^3) is taken back through the inverse, which keeps
+    ''' the sign: -0.125 = 1/(-2)^3 gives -2.
+    ''' </summary>
+    <Fact>
+    Public Sub ANegativeValueUnderTheInverseCubeTransformKeepsItsSign()
+        Dim grd As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
+        GlobalSettings.ChartHeight = 5
+        GlobalSettings.ChartLeft = 10
+        grd.ResetWorkbook()
+        grd.GrdFrmLoadedFlag = True
+        grd.Sheet.SetValue(0, 0, -0.125)
+
+        Dim rec As New Values.ValueType
+        rec.VarNo = 1
+        rec.Row = 1
+        rec.InternalType = ZENDEZO.Enums._InternalType.Numeric
+        rec.powertrans = 7
+        Assert.Equal(-2.0, CDbl(ProcDataHelpers.GetSheetValue(rec)), 9)
+        Assert.False(rec.IsMissing)
+    End Sub
+
 End Class
