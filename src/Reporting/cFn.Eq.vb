@@ -268,7 +268,7 @@ Module FitRoutines
                         NumStep(I) = W
                     ElseIf (V = (-1.0#)) Then
                         NumStep(I) = (1.0# / W)
-                    ElseIf (Math.Abs(V) = 2.0#) Then
+                    ElseIf (V = 2.0#) Then
                         If (2.0# * Math.Log(Math.Abs(W)) <= 87.0#) Then
                             NumStep(I) = (W * W)
                         Else
@@ -281,7 +281,7 @@ Module FitRoutines
                         Else
                             NumStep(I) = -1.7E+308
                         End If
-                    ElseIf (Math.Abs(V) = 3.0#) Then
+                    ElseIf (V = 3.0#) Then
                         If (3.0# * Math.Log(Math.Abs(W)) <= 87.0#) Then
                             NumStep(I) = ((W * W) * W)
                         Else
@@ -294,7 +294,17 @@ Module FitRoutines
                         Else
                             NumStep(I) = -1.7E+308
                         End If
+                    ElseIf (V = Math.Floor(V)) Then
+                        If ((V * Math.Log(Math.Abs(W))) <= 87.0#) Then
+                            NumStep(I) = (W ^ V)
+                        Else
+                            NumStep(I) = -1.7E+308
+                        End If
+                    Else
+                        NumStep(I) = -1.7E+308
                     End If
+                Else
+                    NumStep(I) = -1.7E+308
                 End If
                 ii = K
             Case 7
