@@ -67,7 +67,7 @@ Friend NotInheritable Class SelectAllUndoAction
                     selectionRange = Me.Ranges(num4)
                     ' These bounds are 1-based and inclusive: Row 4 with RowCount 3 gives rows 5
                     ' to 7.
-                    isBorders = SheetFileHelpers.FillUnlockedColumns(selectionRange.Row + 1,
+                    isBorders = isBorders Or SheetFileHelpers.FillUnlockedColumns(selectionRange.Row + 1,
                         selectionRange.Row + selectionRange.RowCount,
                         selectionRange.Column + 1,
                         selectionRange.Column + selectionRange.ColumnCount,
