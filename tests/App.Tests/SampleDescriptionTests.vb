@@ -97,6 +97,30 @@ Public Class SampleDescriptionTests
     End Sub
 
     <Fact>
+    Public Sub StemAndLeafFencesUseBothHingesOfSevenValues()
+        ' 10 20 30 40 50 60 105: the hinge depth is 2.5, so the hinges are (20 + 30) / 2 = 25 and
+        ' (50 + 60) / 2 = 55, and the upper fence 55 + 1.5 * 30 = 100 leaves 105 outside the plot.
+        ' Taking 60 alone as the upper hinge would put the fence at 112.5 and plot 105.
+        ProcedureRun.TypeColumns({10, 20, 30, 40, 50, 60, 105})
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(27)
+        For Each textSlot As Integer In {9, 11, 27}
+            panel.PanelObjects(textSlot).V(0) = ""
+        Next
+        panel.PanelObjects(1).V(0) = "1"
+        panel.PanelObjects(21).V(0) = "0"
+        panel.PanelObjects(24).V(0) = "1.5"
+
+        Dim newProc As New ZENDEZO.StemLeafClass
+        newProc.BuildStemLeaf(319, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        ' 105 is listed apart, so the plot runs in stems of ten up to 60, the second value from
+        ' the top; plotting 105 would need stems of a hundred.
+        Assert.Contains("2   60", report)
+    End Sub
+
+    <Fact>
     Public Sub RunsTestAboutTheMeanReportsExactAndNormalProbabilities()
         ' 3 8 1 9 2 7 4 6 5 10 about the mean 5.5: below, above, below, ... ten runs of n1 = 5
         ' and n2 = 5. Ten runs is the most possible, P(R = 10) = 2 / C(10, 5) = 2 / 252 =
