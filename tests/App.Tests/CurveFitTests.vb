@@ -1,7 +1,8 @@
 ''' <summary>
 ''' The curve fit over a family of power models (procedure 356, FitReportWriter2, as PanelFrm
 ''' dispatches it): a response and a predictor typed into the data window, every one- and two-term
-''' model of the family fitted, and the report window ranking them by R-squared.
+''' model of the family fitted, and the report window ranking them by R-squared. The power step of
+''' a user-written model (FitRoutines.ApplyOperation).
 ''' </summary>
 Public Class CurveFitTests
 
@@ -114,6 +115,20 @@ Public Class CurveFitTests
 
         Assert.False(errorShown)
         Assert.Contains("+ B8 *  + B9 *", GlobalSettings.LastOutputForm.TextControl1.Text)
+    End Sub
+
+    <Fact>
+    Public Sub PowerOfANegativeBaseKeepsTheExponentsSign()
+        ' A user model's power step (FitRoutines.ApplyOperation, operation 6, as
+        ' CurveModels.EvaluatePostfix calls it on a stack used from index 1): -2 ^ -2 is 0.25 and
+        ' -2 ^ 4 is 16.
+        Dim retCode As Integer
+        Dim stack() As Double = {0, -2, -2}
+        FitRoutines.ApplyOperation(6, 3, stack, retCode)
+        Assert.Equal(0.25, stack(1))
+        stack = {0, -2, 4}
+        FitRoutines.ApplyOperation(6, 3, stack, retCode)
+        Assert.Equal(16.0, stack(1))
     End Sub
 
     ''' <summary>
