@@ -210,14 +210,12 @@ Namespace Reporting
         ''' 0. For example, DerivStep = 1e-6 and beta = 2 give a step of about 2.000001e-6.
         ''' </summary>
         Private Sub ComputeGradientAndError()
+            EvaluateObjective()
+            _errorValue = _finalValue
             If _fitState.FPT.NumParms > 0 Then
-                EvaluateObjective()
-                _errorValue = _finalValue
                 For _tempIndexA = 1 To _fitState.FPT.NumParms
                     _fitState.FPT.Gradient(_tempIndexA) = 0.0
                     If _fitState.FPT.FixedBound(_tempIndexA) <> 0.0 Then
-                        EvaluateObjective()
-                        _errorValue = _finalValue
                         If _errorValue <> -1.7E+308 Then
                             _lambdaValue = _fitState.FPT.Beta(_tempIndexA)
                             _stepDelta = _fitState.FPT.DerivStep * (Math.Abs(_lambdaValue) + _fitState.FPT.DerivStep)
@@ -243,8 +241,6 @@ Namespace Reporting
                 Next
                 _boundValue = _fitState.FPT.SdErr * Math.Sqrt(_lowerTol)
             Else
-                EvaluateObjective()
-                _errorValue = _finalValue
                 _boundValue = _fitState.FPT.SdErr
             End If
         End Sub

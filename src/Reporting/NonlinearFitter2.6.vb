@@ -203,16 +203,14 @@ Namespace Reporting
             End If
         End Sub
         Private Sub ComputeGradients()
+            GuardedEvaluate()
+            SpareValue10 = SpareValue15
             If Fit.FPT.NumParms > 0 Then
-                GuardedEvaluate()
-                SpareValue10 = SpareValue15
                 For SpareInt45 = 1 To Fit.FPT.NumParms
                     Fit.FPT.Gradient(SpareInt45) = 0.0#
                     ' Parameters with FixedBound = 0 keep a zero gradient and add nothing to the
                     ' variance.
                     If Fit.FPT.FixedBound(SpareInt45) <> 0 Then
-                        GuardedEvaluate()
-                        SpareValue10 = SpareValue15
                         If SpareValue10 <> -1.7E+308 Then
                             SpareValue1 = Fit.FPT.Beta(SpareInt45)
                             ' Forward-difference step scaled to the parameter's size. For example,
@@ -239,8 +237,6 @@ Namespace Reporting
                 SpareValue18 = Fit.FPT.SdErr * Sqrt(SpareValue3)
             Else
                 ' With no parameters there is no gradient term, and the error is SdErr alone.
-                GuardedEvaluate()
-                SpareValue10 = SpareValue15
                 SpareValue18 = Fit.FPT.SdErr
             End If
         End Sub

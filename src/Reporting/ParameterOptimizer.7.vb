@@ -173,14 +173,12 @@ Namespace Reporting
         End Sub
 
         Private Sub ComputePredictionError()
+            ComputeSlopeEstimate()
+            _weightedSS = _sigmaSquared
             If _plotParams.NumParms > 0 Then
-                ComputeSlopeEstimate()
-                _weightedSS = _sigmaSquared
                 For _loopCounterC = 1 To _plotParams.NumParms
                     _workVector(_loopCounterC) = 0.0
                     If _weightVector(_loopCounterC) <> 0.0 Then
-                        ComputeSlopeEstimate()
-                        _weightedSS = _sigmaSquared
                         If _weightedSS <> -1.7E+308 Then
                             _lambdaStep = _solutionVector(_loopCounterC)
                             ' The step grows with the parameter's size but never reaches zero. For
@@ -209,8 +207,6 @@ Namespace Reporting
                 Next
                 _boundWidth = _plotParams.SdErr * Math.Sqrt(_sdError)
             Else
-                ComputeSlopeEstimate()
-                _weightedSS = _sigmaSquared
                 _boundWidth = _plotParams.SdErr
             End If
         End Sub
