@@ -1231,7 +1231,7 @@ Module MatrixRoutines
                     Next k
                     fValue = leftVectors(i, i)
                     gValue = System.Math.Sqrt(sValue)
-                    If fValue >= 0.0# Then gValue = -gValue
+                    gValue = -SpecialFunctions.TransferSign(gValue, fValue)
                     hValue = fValue * gValue - sValue
                     leftVectors(i, i) = fValue - gValue
                     For j = l To colCount
@@ -1264,7 +1264,7 @@ Module MatrixRoutines
                     Next k
                     fValue = leftVectors(i, l)
                     gValue = System.Math.Sqrt(sValue)
-                    If fValue >= 0.0# Then gValue = -gValue
+                    gValue = -SpecialFunctions.TransferSign(gValue, fValue)
                     hValue = fValue * gValue - sValue
                     leftVectors(i, l) = fValue - gValue
                     For k = l To colCount
@@ -1421,7 +1421,7 @@ Module MatrixRoutines
                 ' k). fValue then starts the first rotation of the implicit step.
                 fValue = ((yValue - zValue) * (yValue + zValue) + (gValue - hValue) * (gValue + hValue)) / (2.0# * hValue * yValue)
                 gValue = System.Math.Sqrt(fValue * fValue + 1.0#)
-                If fValue >= 0.0# Then signedRoot = System.Math.Abs(gValue) Else signedRoot = -System.Math.Abs(gValue)
+                signedRoot = SpecialFunctions.TransferSign(gValue, fValue)
                 fValue = ((xValue - zValue) * (xValue + zValue) + hValue * (yValue / (fValue + signedRoot) - hValue)) / xValue
                 cosine = 1.0#
                 sValue = 1.0#
