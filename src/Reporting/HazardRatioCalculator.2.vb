@@ -614,8 +614,6 @@ Partial Module HazardRatioCalculator
                 For CurrT = 1 To k.NumRelTimes
                     TimeTarg = k.RelTimes(CurrT)
 
-                    ' t2 is reallocated once per time and again for each group.
-                    ReDim t2(8)
                     For Curr2 = 1 To k.NumGroups
                         If (J1 = 0) Then
                             ChartHelpers.PollForCancel()

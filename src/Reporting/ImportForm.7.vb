@@ -507,14 +507,13 @@ Partial Friend NotInheritable Class ImportForm
                     Else
                         ' Select one or more
                         Dim varCount As Integer = SourceFile.NumVarsToImport
-                        ' Any entry above _columnCount is set to 0 and taken off the count. Kept
+                        ' Any entry above _columnCount is dropped and taken off the count. Kept
                         ' entries are moved to the front, and the ReDim below keeps only the first
                         ' NumVarsToImport + 1 slots.
                         Dim keptVar As Integer
                         For J As Integer = 1 To varCount
                             If (SourceFile.ImportVar(J) > _columnCount) Then
                                 SourceFile.NumVarsToImport -= 1
-                                SourceFile.ImportVar(J) = 0
                             Else
                                 keptVar += 1
                                 SourceFile.ImportVar(keptVar) = SourceFile.ImportVar(J)
