@@ -51,12 +51,6 @@ Partial Friend NotInheritable Class ExportForm
          .Priority = FileSettings.TextFieldLength
          .Group = FileSettings.ExtraTextFieldLength
 
-         .Slot = .Revision * .Priority +
-                 (.Group + 4) * .Category
-
-         .Channel = .Revision * .Priority
-
-
          ' Arrays here are 1-based, so slot 0 is unused. Slots for empty add-on variables are
          ' never filled and stay 0.
          ReDim varNumbers(.Revision)

@@ -381,8 +381,6 @@ BYE:
         Fit.ResidRaw(Fit.Row) = FitRoutines.BackTransformY(Fit.FPT.YTransNo, Fit.YTran(Fit.Row))
         If Fit.ResidRaw(Fit.Row) <> -1.7E+308 Then
             Fit.ResidRaw(Fit.Row) = YHat - Fit.ResidRaw(Fit.Row)
-        Else
-            Fit.ResidRaw(Fit.Row) = -1.7E+308
         End If
 3335:
         If (Fit.StorePred = 1) Then

@@ -37,7 +37,6 @@ Namespace Reporting
             ChartHelpers.PollForCancel()
 
             For Hits = 1 To Edges
-                MatrixPrintHelpers.MapTriangularIndex(InitialIndex, Hits, Channel, Mask)
                 Lambdas(0) = Lambdas(0) - Lambdas(Hits) * Kappas(Hits)
             Next
 
