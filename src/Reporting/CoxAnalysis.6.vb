@@ -49,7 +49,6 @@ Namespace Reporting
                         ReportCells(5) = ListSamples.FormatNumberValue(ChiSquareStat, FormatStrings(3))
                         ReportCells(6) = ListSamples.FormatNumberValue(ExpDiffRatio, FormatStrings(5))
                         ImprovementRatio = 0.0
-                        ReportCells(7) = ListSamples.FormatNumberValue(Dataset.Scale - ImprovementRatio, FormatStrings(13))
                     ElseIf d = Dataset.ModelKind.NumTerms + 1 Then
                         ' full model row
                         ReportCells(1) = StringTable.ReadString(979827)
@@ -66,7 +65,6 @@ Namespace Reporting
                         Else
                             ImprovementRatio = 0.0
                         End If
-                        ReportCells(7) = ListSamples.FormatNumberValue(Dataset.Scale - ImprovementRatio, FormatStrings(13))
                     Else
                         ' model without the term
                         DfCount = Dataset.ModelKind.Terms(d).NumDF
@@ -85,8 +83,8 @@ Namespace Reporting
                         Else
                             ImprovementRatio = 0.0
                         End If
-                        ReportCells(7) = ListSamples.FormatNumberValue(Dataset.Scale - ImprovementRatio, FormatStrings(13))
                     End If
+                    ReportCells(7) = ListSamples.FormatNumberValue(Dataset.Scale - ImprovementRatio, FormatStrings(13))
 
                     ' A label longer than Bandwidth gets a line of its own. The numbers then
                     ' follow on the next line under an empty label.
