@@ -303,15 +303,13 @@ Partial Friend NotInheritable Class CorrelationMatrixBuilder3
         If _plotArea.ShowCov < 2 Then
             _header = StringTable.ReadString(1360710)
             GoTo L3
-        ElseIf _plotArea.ShowCov >= 2 Then
+        Else
             ReDim _plotArea.Covariates(1)
             Call ProcDataHelpers.InitializeFactors(_panelObjects(5).V(0), 0, 0, _plotArea.ShowEigen, _plotArea.Covariates)
             If _plotArea.ShowEigen >= 1 Then
                 _plotArea.ShowEigen = 1
                 _plotArea.Covariates(1).Var.InternalType = ZENDEZO.Enums._InternalType.TextOrNumeric
             End If
-        Else
-            _plotArea.ShowEigen = 0
         End If
 
         ' At most one instrument variable is allowed. None is accepted.
