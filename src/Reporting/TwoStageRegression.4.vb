@@ -132,7 +132,6 @@ Partial Friend NotInheritable Class TwoStageRegression
 		ReDim _model.RowsNoMissing(_totalRows)
 
 		_filteredCount = 0
-		_lastValidRow = 0
 
 		For j = 1 To _model.NumVars
 			' These start at the opposite extremes so the first valid value replaces both.
@@ -171,8 +170,6 @@ Partial Friend NotInheritable Class TwoStageRegression
 					_model.NumRowsNoMissing = _model.NumRowsNoMissing + 1
 					_model.RowsNoMissing(_model.NumRowsNoMissing) = _currentRow
 
-					_lastValidRow = _currentRow
-
 					' The weight is always 1 here, so _weightSum ends up equal to N.
 					_rowWeight = 1.0
 					_model.N = _model.N + 1
@@ -209,7 +206,6 @@ Partial Friend NotInheritable Class TwoStageRegression
 			' On success _status is -1. Otherwise it stays 0 and _errorMessage is set.
 			_status = -1
 			' The array is trimmed to the count of filtered rows.
-			_filteredCount = _model.NumRowsAfterFilter
 			ReDim Preserve _model.RowsAfterFilter(_filteredCount)
 
 		Else

@@ -14,7 +14,6 @@ Namespace Reporting
         Private _heOutput As Reporting2.HeType
         Private _linesOnPage As Integer
         Private _dataColumnCount As Integer
-        Private _lastValidRow As Integer
         Private _coefficientText As String
         Private _filteredCount As Integer
         Private _scratchA As Integer
