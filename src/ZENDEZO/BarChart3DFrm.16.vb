@@ -161,9 +161,7 @@ Partial Public NotInheritable Class BarChart3DFrm
 	Private Sub GatherButtons()
 		Dim C As Control
 		For Each TPage As TabPage In TabControl.TabPages
-			Dim Cs(TPage.Controls.Count - 1) As Control
-			TPage.Controls.CopyTo(Cs, 0)
-			For Each C In Cs
+			For Each C In New System.Collections.ArrayList(TPage.Controls)
 				GetPanelBlueBorder2().Controls.Add(C)
 			Next
 		Next
