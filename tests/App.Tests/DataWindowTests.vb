@@ -79,11 +79,7 @@ Public Class DataWindowTests
     ''' </summary>
     <Fact>
     Public Sub ClearedFormulasAreAllDroppedWhenTheFormulasAreParsedAgain()
-        Dim grd As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
-        GlobalSettings.ChartHeight = 5
-        GlobalSettings.ChartLeft = 10
-        grd.ResetWorkbook()
-        grd.GrdFrmLoadedFlag = True
+        Dim grd As ZENDEZO.GrdFrm = ProcedureRun.NewDataFile()
         For Each col As Integer In {2, 3}
             Dim entry As New AppEnums.ColumnGroupInfo
             entry.Index = col
@@ -101,11 +97,7 @@ Public Class DataWindowTests
     ''' </summary>
     <Fact>
     Public Sub ANegativeValueUnderTheInverseCubeTransformKeepsItsSign()
-        Dim grd As ZENDEZO.GrdFrm = AppHost.Forms.GetGrdForm()
-        GlobalSettings.ChartHeight = 5
-        GlobalSettings.ChartLeft = 10
-        grd.ResetWorkbook()
-        grd.GrdFrmLoadedFlag = True
+        Dim grd As ZENDEZO.GrdFrm = ProcedureRun.NewDataFile()
         grd.Sheet.SetValue(0, 0, -0.125)
 
         Dim rec As New Values.ValueType

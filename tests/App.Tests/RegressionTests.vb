@@ -74,14 +74,7 @@ Public Class RegressionTests
         ' 15 - 13 = 2 with standard error 0.81649658 on 4 df give t = 5 / 0.81649658 =
         ' 6.12372436 and -1 / 0.81649658 = -1.22474487, so P(T > 6.12372436) = 0.00180112 and
         ' P(T < -1.22474487) = 0.14393207; the overall probability is the larger, 0.14393207.
-        Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
-        Dim data(,) As Double = {{10, 12, 1}, {12, 16, 1}, {14, 20, 1}, {12, 10, 2}, {14, 14, 2}, {16, 18, 2}}
-        For row As Integer = 0 To 5
-            For col As Integer = 0 To 2
-                grid.Sheet.SetValue(row, col, data(row, col))
-            Next
-        Next
-        ProcedureRun.OpenReportWindows()
+        ProcedureRun.TypeColumns({10, 12, 14, 12, 14, 16}, {12, 16, 20, 10, 14, 18}, {1, 1, 1, 2, 2, 2})
         Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(200)
         panel.PanelObjects(1).V(0) = "1"
         panel.PanelObjects(2).V(0) = "2"
