@@ -7,6 +7,7 @@ Partial Public NotInheritable Class BoxPlotFrm
 
     Private Sub OnLegendSelectionChanged(d As Object, e As EventArgs)
         Dim IG As Integer = GetCheckedListBox49().SelectedIndex
+        If IG < 0 Then Exit Sub
         Dim boo As Boolean = GetCheckedListBox49().GetItemChecked(IG)
         ' The list position is zero-based and the map is offset by one; results outside 1 to
         ' NumSLab are ignored.
