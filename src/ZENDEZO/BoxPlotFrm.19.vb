@@ -89,7 +89,7 @@ Partial Public Class BoxPlotFrm
 			Case Is = 30, 32
                 _boxPlot.Legend.SymbolLabels(0).TxT = _textLineSettings.Clone
 			Case Is = 31, 33
-                _boxPlot.Legend.SymbolLabels(GetCheckedListBox49().SelectedIndex + 1).TxT = _textLineSettings.Clone
+                _boxPlot.Legend.SymbolLabels(_sLabIndexMap(GetCheckedListBox49().SelectedIndex + 1)).TxT = _textLineSettings.Clone
 			Case Is = 34
                 _boxPlot.Legend.Label2 = _textLineSettings.Clone
 			Case Is = 35, 36
