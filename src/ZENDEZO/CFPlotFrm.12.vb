@@ -287,9 +287,11 @@ Partial Public NotInheritable Class CFPlotFrm
         ' they were.
         If GNum <= _scatterPlot.Legend.NumVLab And GNum > 0 Then
             With _scatterPlot.Legend.ValueLabels2(GNum)
-                If .Show = 0 Then
+                If Visible = False Then
+                    .Show = 0
                     GetPanel50.Enabled = False
                 Else
+                    .Show = 1
                     GetPanel50.Enabled = True
                 End If
                 If .CustomFont = 0 Then
