@@ -281,6 +281,7 @@ Partial Public NotInheritable Class BAPlotFrm
                 GlobalSettings.CategoryNameFormat = PathHelper.GetFilePath(.FileName)
                 Dim read As New IO.StreamReader(OpenDialog.FileName)
                 Dim line As String = read.ReadToEnd()
+                read.Close()
 
                 ' This is set before LoadFromString, so the load sees the current input's subtype.
                 _plot.PlotSubType = _plotInType.SpInParms.PlotSubType
@@ -295,7 +296,6 @@ Partial Public NotInheritable Class BAPlotFrm
                 End Try
 
                 StartBackgroundRender()
-                read.Close()
             End If
         End With
 

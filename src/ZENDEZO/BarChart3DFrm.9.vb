@@ -297,6 +297,7 @@ Partial Public NotInheritable Class BarChart3DFrm
 
                 StringInStream = New System.IO.StreamReader(.FileName)
                 StringInData = StringInStream.ReadToEnd
+                StringInStream.Close()
 
                 ' The whole file is read, then passed through FormatTextConverter.String_ before
                 ' Chart parses it for the current FormType.
@@ -310,8 +311,6 @@ Partial Public NotInheritable Class BarChart3DFrm
                 End Try
 
                 RenderChart(False)
-
-                StringInStream.Close()
 
             End If
         End With

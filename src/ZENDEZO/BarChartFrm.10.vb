@@ -338,6 +338,7 @@ Partial Public NotInheritable Class BarChartFrm
                 ' The whole file is read as text and passed through FormatTextConverter before
                 ' Chart loads it for FormType.
                 LineTypes = AStreamReader.ReadToEnd
+                AStreamReader.Close()
 
                 Chart.LoadFromParts(FormType, FormatTextConverter.ConvertText(LineTypes))
                 ' Controls are rebound from the loaded settings under _isLoading so that the new
@@ -349,8 +350,6 @@ Partial Public NotInheritable Class BarChartFrm
                     _isLoading = 0
                 End Try
                 StartRedraw()
-
-                AStreamReader.Close()
 
             End If
         End With

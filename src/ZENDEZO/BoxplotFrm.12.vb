@@ -253,6 +253,7 @@ Partial Public NotInheritable Class BoxPlotFrm
             GlobalSettings.CategoryNameFormat = PathHelper.StripFileName(.FileName)
             Dim sr As New System.IO.StreamReader(.FileName)
             Dim s As String = sr.ReadToEnd()
+            sr.Close()
             ' The template is applied to _boxPlot before the controls are refreshed from it. The
             ' same hold on the phase as in OnRedrawClick applies.
             Call _boxPlot.ChangeFromStructure(Me.CurrentFormType, Me.CurrentDataInputType, FormatTextConverter.DeserializeObject(s))
@@ -263,9 +264,6 @@ Partial Public NotInheritable Class BoxPlotFrm
                Me._errBarPhase = 0
             End Try
             Call RunBackgroundUpdate()
-            ' The reader is closed only after the template has been applied and the redraw has
-            ' started.
-            sr.Close()
          End If
       End With
 

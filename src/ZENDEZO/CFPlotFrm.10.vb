@@ -220,6 +220,7 @@ Namespace ZENDEZO
                     Reporting.GlobalSettings.CategoryNameFormat = Reporting.PathHelper.GetDirectory(.FileName)
                     Str = New StreamReader(O.FileName)
                     Txt = Str.ReadToEnd
+                    Str.Close()
                     ' The subtype is always taken from the plot input and is set before the file
                     ' text is parsed.
                     _scatterPlot.PlotSubType = _plotInput.ScatterParms.PlotSubType
@@ -231,7 +232,6 @@ Namespace ZENDEZO
                         _isLoading = 0
                     End Try
                     StartBackgroundRedraw()
-                    Str.Close()
                 End If
             End With
         End Sub

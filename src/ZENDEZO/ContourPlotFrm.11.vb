@@ -295,6 +295,7 @@ Partial Public NotInheritable Class ContourPlotFrm
                 Reporting.GlobalSettings.CategoryNameFormat = Reporting.PathHelper.ReturnPathOnly(.FileName)
                 myStream = New StreamReader(newOpenFile.FileName)
                 PrefString = myStream.ReadToEnd
+                myStream.Close()
                 ' Files are read through GetPref and written through AddPref, so a preferences
                 ' file loads only if it was written by that same pair.
                 ContourPlot.ParseFromString(Reporting.FormatTextConverter.GetPref(PrefString))
@@ -306,7 +307,6 @@ Partial Public NotInheritable Class ContourPlotFrm
                 End Try
                 ' The preview is redrawn only after the controls reflect the loaded settings.
                 StartPlotWorker()
-                myStream.Close()
             End If
         End With
 

@@ -164,6 +164,7 @@ Partial Public NotInheritable Class HistogramFrm
                 Dim MyString As String
 
                 MyString = MyReader.ReadToEnd()
+                MyReader.Close()
 
                 ' The file text is decoded before loading. Saving encodes with the matching
                 ' EnCode, so files round-trip only through this converter pair.
@@ -177,7 +178,6 @@ Partial Public NotInheritable Class HistogramFrm
                     _intSetting25 = 0
                 End Try
                 StartBackgroundRedraw()
-                MyReader.Close()
             End If
         End With
     End Sub

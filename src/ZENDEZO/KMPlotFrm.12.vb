@@ -308,6 +308,7 @@ Partial Public NotInheritable Class KMPlotFrm
                 ' The whole file is read as one string and passed through FormatTextConverter
                 ' before the model parses it.
                 Dim NKD As String = SW.ReadToEnd()
+                SW.Close()
                 Me.Plot.ReadFromString(FormatTextConverter.FromStringArrayToString(NKD))
 
                 ' The controls are refilled from the newly read model before the redraw starts, so
@@ -319,7 +320,6 @@ Partial Public NotInheritable Class KMPlotFrm
                     IsLoading = 0
                 End Try
                 Me.StartBackgroundRedraw()
-                SW.Close()
 
             End If
 

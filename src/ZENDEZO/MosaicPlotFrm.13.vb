@@ -281,6 +281,7 @@ Namespace ZENDEZO
 
           ' The whole file is read into memory, converted, and then deserialized for FormKind.
           TestStr = reader.ReadToEnd()
+          reader.Close()
 
           MosaicPlot.Deserialize(FormKind, Reporting.FormatTextConverter.StringToVar(TestStr))
 
@@ -293,7 +294,6 @@ Namespace ZENDEZO
           End Try
 
           RequestPlot()
-          reader.Close()
         End If
       End With
     End Sub

@@ -206,6 +206,7 @@ Partial Public NotInheritable Class ParetoFrm
                 Dim tr As System.IO.StreamReader
                 tr = New System.IO.StreamReader(.FileName)
                 Dim sft As String = tr.ReadToEnd
+                tr.Close()
                 ' String_to_DT reverses the DT_to_String used by Save, so a saved file loads back.
                 _barChart.LoadFromParts(FormKind, FormatTextConverter.String_to_DT(sft))
                 _intValue16 = 1
@@ -215,7 +216,6 @@ Partial Public NotInheritable Class ParetoFrm
                     _intValue16 = 0
                 End Try
                 StartBackgroundRedraw()
-                tr.Close()
             End If
         End With
     End Sub

@@ -327,6 +327,7 @@ Namespace ZENDEZO
           GlobalSettings.CategoryNameFormat = PathHelper.GetDirectory(.FileName)
           reader = New System.IO.StreamReader(.FileName)
           fileText = reader.ReadToEnd()
+          reader.Close()
           ' The whole file is converted and parsed into _pieChart before the controls are rebuilt
           ' from the new settings.
           _pieChart.Parse(FormatTextConverter.FromFileText(fileText))
@@ -337,8 +338,6 @@ Namespace ZENDEZO
             _loadPhase = 0
           End Try
           StartBackgroundRender()
-          ' The reader is closed only after parsing, the rebuild and the start of the render.
-          reader.Close()
         End If
       End With
 

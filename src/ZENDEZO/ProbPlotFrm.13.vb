@@ -271,6 +271,7 @@ Partial Public NotInheritable Class ProbPlotFrm
                 GlobalSettings.CategoryNameFormat = PathHelper.ProcessPath(.FileName)
                 FileReader = New System.IO.StreamReader(.FileName)
                 Strng = FileReader.ReadToEnd
+                FileReader.Close()
 
                 ' The whole file is read into one string, split into an array and parsed into
                 ' _probPlot, replacing the matching settings.
@@ -284,7 +285,6 @@ Partial Public NotInheritable Class ProbPlotFrm
                 End Try
 
                 StartBackgroundRedraw()
-                FileReader.Close()
 
             End If
         End With

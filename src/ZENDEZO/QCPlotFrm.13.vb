@@ -250,6 +250,7 @@ Partial Public Class QCPlotFrm
 				Reporting.GlobalSettings.CategoryNameFormat = Reporting.PathHelper.CleanUpDir(.FileName)
 				sa = New System.IO.StreamReader(shotdlg.FileName)
 				st = sa.ReadToEnd()
+				sa.Close()
 				' Settings are parsed into Plot before the controls are rebound, so the controls
 				' show the loaded values.
 				Plot.ParseSettings(Reporting.FormatTextConverter.FromFileText(st))
@@ -261,7 +262,6 @@ Partial Public Class QCPlotFrm
 				End Try
 				'Repaint the chart
 				RunPlotWorker()
-				sa.Close()
 			End If
 		End With
 		

@@ -262,6 +262,7 @@ Partial Public NotInheritable Class RosePlotFrm
 
                 Dim reader As New StreamReader(Dialog.FileName)
                 Buffer = reader.ReadToEnd
+                reader.Close()
                 ' Loaded text is unblanked before Parse; it must stay the inverse of BlankINF used
                 ' on save.
                 _rosePlot.Parse(FormatTextConverter.UnblankINF(Buffer))
@@ -272,7 +273,6 @@ Partial Public NotInheritable Class RosePlotFrm
                     _counterP = 0
                 End Try
                 StartPlotWorker()
-                reader.Close()
 
             End If
         End With

@@ -236,6 +236,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 				GlobalSettings.CategoryNameFormat = PathHelper.WithoutLastFolder(.FileName)
 				sr = New StreamReader(.FileName)
 				i = sr.ReadToEnd
+				sr.Close()
 				' The current subtype is set before the file's settings are loaded.
 				Plot.PlotSubType = _plotSettings.Params.PlotSubType
 				Plot.LoadSettings(FormatTextConverter.xSPLDeobFromBytes64(i))
@@ -246,9 +247,6 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 					_intValue23 = 0
 				End Try
 				RedrawChart(False)
-				' The reader is closed only after the redraw, so an exception earlier leaves the
-				' file open.
-				sr.Close()
 			End If
 		End With
 	End Sub

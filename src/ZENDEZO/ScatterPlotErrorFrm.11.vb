@@ -248,6 +248,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                 GlobalSettings.CategoryNameFormat = PathHelper.FilePathGet(.FileName)
                 Stream = New StreamReader(.FileName)
                 Text = Stream.ReadToEnd
+                Stream.Close()
 
                 _scatterPlot.PlotSubType = ScatterPlotIn.ScatterParms.PlotSubType    'needed in case save & loaded from different series plot window (line vs bar)
                 ' Settings are loaded from the text read above, so the form is refilled only after
@@ -260,7 +261,6 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                     _loadingFlag = 0
                 End Try
                 StartRenderWorker()
-                Stream.Close()
             End If
         End With
     End Sub

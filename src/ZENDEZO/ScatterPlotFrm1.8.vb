@@ -240,6 +240,7 @@ Namespace ZENDEZO
 					GlobalSettings.CategoryNameFormat = PathHelper.GetDirectoryPath(.FileName)
 					MyStreamRead = New System.IO.StreamReader(.FileName)
 					parms = MyStreamRead.ReadToEnd
+					MyStreamRead.Close()
 					' The form's current subtype is in place before the file text is parsed.
 					_scatterPlot.PlotSubType = PlotInput.ScatterParms.PlotSubType
 					' CharDataToStr reverses the StrToCharData conversion used when saving.
@@ -252,7 +253,6 @@ Namespace ZENDEZO
 					End Try
 
 					StartBackgroundRedraw()
-					MyStreamRead.Close()
 				End If
 			End With
 		End Sub

@@ -228,6 +228,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 				'Now, read the passed information from the file
 				FileReader = New System.IO.StreamReader(GetFile.FileName)
 				InString = FileReader.ReadToEnd
+				FileReader.Close()
 				SurfacePlot.PlotSubType = CType(InputModel.PlotParams.PlotSubType, Enums._PlotSubType)
 				' FromFileFormat must stay the inverse of the ToFileFormat used when saving.
 				SurfacePlot.LoadFromText(FormatTextConverter.FromFileFormat(InString))
@@ -239,7 +240,6 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 					_loadState = 0
 				End Try
 				RefreshPlot(False)
-				FileReader.Close()
 			End If
 		End With
 	End Sub

@@ -253,6 +253,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
             ' The whole template is read as one string, converted, and then applied to _violinPlot
             ' before the controls are reloaded.
             ReadString = MyReader.ReadToEnd
+            MyReader.Close()
 
             'Transfer file internals
             _violinPlot.SetMemberValues(FormType, DataInputType, Reporting.FormatTextConverter.F10F10F10(ReadString))
@@ -266,8 +267,6 @@ Partial Public NotInheritable Class ViolinPlotFrm
             End Try
 
             RunPlotWorker()
-            'Close stream reader
-            MyReader.Close()
          End If
       End With
    End Sub
