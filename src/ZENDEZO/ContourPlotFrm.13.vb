@@ -188,6 +188,7 @@ Partial Public NotInheritable Class ContourPlotFrm
     Private Sub LoadLineSettings(ByVal sender As Object, ByVal e As EventArgs)
 
         Dim ind As Integer = CheckedList04.SelectedIndex
+        If ind < 0 Then Exit Sub
         Dim IsChecked As Boolean = CheckedList04.GetItemChecked(ind)
         ' Line entries are 1-based, one per list item.
         With ContourPlot.Line(ind + 1)
@@ -233,6 +234,7 @@ Partial Public NotInheritable Class ContourPlotFrm
     Private Sub LoadVerticalLabelSettings(ByVal sender As Object, ByVal e As EventArgs)
 
         Dim ind As Integer = CheckedList02.SelectedIndex
+        If ind < 0 Then Exit Sub
         Dim IsChecked As Boolean = CheckedList02.GetItemChecked(ind)
         ' _vLabOrder maps the list position to the VLab slot.
         Dim tmp As Integer = _vLabOrder(ind + 1)
@@ -293,6 +295,7 @@ Partial Public NotInheritable Class ContourPlotFrm
     Private Sub LoadSymbolLabelSettings(ByVal sender As Object, ByVal e As EventArgs)
 
         Dim ind As Integer = CheckedList01.SelectedIndex
+        If ind < 0 Then Exit Sub
         Dim IsChecked As Boolean = CheckedList01.GetItemChecked(ind)
         ' _sLabOrder maps the list position to the SLab slot.
         Dim tmp As Integer = _sLabOrder(ind + 1)
