@@ -75,10 +75,9 @@ Partial Public NotInheritable Class BAPlotFrm
 			Case 30, 32
                 _plot.Legend.SymbolLabels(0).TxT = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
 			Case 31, 33
-                ' This branch indexes SLab by list position plus one directly. The SLab title
-                ' branch (41/42) goes through _intArrayB instead, so the two can reach different
-                ' slots for the same selection.
-                _plot.Legend.SymbolLabels(GetCheckedListBox2().SelectedIndex + 1).TxT = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
+                ' The SLab slot comes from _intArrayB, as in the title branch (41/42), so the same
+                ' selection reaches the same slot.
+                _plot.Legend.SymbolLabels(_intArrayB(GetCheckedListBox2().SelectedIndex + 1)).TxT = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
 			Case 34
                 _plot.Legend.Label2 = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
 			Case 35, 36

@@ -76,10 +76,8 @@ Partial Public NotInheritable Class BarChartFrm
             Case 30, 32
                 Chart.Legend.SymbolLabels(0).TxT = CType(_textLineData.Clone, TextLineStructure)
             Case 31, 33
-                ' For TxT the list position plus one is used as the SymbolLabels index directly.
-                ' For Title, codes 41 and 42 map it through _indexMapC, so the two can reach
-                ' different entries for the same selection.
-                Chart.Legend.SymbolLabels(GetCheckedListControl28().SelectedIndex + 1).TxT = CType(_textLineData.Clone, TextLineStructure)
+                ' TxT, like Title in codes 41 and 42, maps the list position through _indexMapC.
+                Chart.Legend.SymbolLabels(_indexMapC(GetCheckedListControl28().SelectedIndex + 1)).TxT = CType(_textLineData.Clone, TextLineStructure)
             Case 34
                 Chart.Legend.Label2 = CType(_textLineData.Clone, TextLineStructure)
             Case 35, 36

@@ -96,9 +96,8 @@ Partial Public NotInheritable Class CFPlotFrm
             Case 30, 32
                 _scatterPlot.Legend.SymbolLabels(0).TxT = DirectCast(_textLines.Clone(), Reporting.LegendStructures.TextLineStructure)
             Case 31, 33
-                ' Here the position plus one is used directly as the SymbolLabels slot, with no
-                ' _sLabIndex lookup as in steps 41 and 42.
-                _scatterPlot.Legend.SymbolLabels(CheckedList2.SelectedIndex + 1).TxT = DirectCast(_textLines.Clone(), Reporting.LegendStructures.TextLineStructure)
+                ' The SymbolLabels slot comes from _sLabIndex, as in steps 41 and 42.
+                _scatterPlot.Legend.SymbolLabels(_sLabIndex(CheckedList2.SelectedIndex + 1)).TxT = DirectCast(_textLines.Clone(), Reporting.LegendStructures.TextLineStructure)
             Case 34
                 _scatterPlot.Legend.Label2 = DirectCast(_textLines.Clone(), Reporting.LegendStructures.TextLineStructure)
             Case 35, 36

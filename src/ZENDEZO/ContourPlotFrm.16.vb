@@ -67,10 +67,9 @@ Partial Public NotInheritable Class ContourPlotFrm
             Case 30, 32
                 ContourPlot.Legend.SymbolLabels(0).TxT = _textLineStructure.Clone
             Case 31, 33
-                ' The SymbolLabels slot here is the list position plus one, with no order map.
-                ' Codes 41 and 42 go through _sLabOrder instead, so the same selection can reach
-                ' different slots.
-                ContourPlot.Legend.SymbolLabels(CheckedList01().SelectedIndex + 1).TxT = _textLineStructure.Clone
+                ' The SymbolLabels slot comes from _sLabOrder, the same map that codes 41 and 42
+                ' use, so the same selection reaches the same slot.
+                ContourPlot.Legend.SymbolLabels(_sLabOrder(CheckedList01().SelectedIndex + 1)).TxT = _textLineStructure.Clone
             Case 34
                 ContourPlot.Legend.Label2 = _textLineStructure.Clone
             Case 35, 36

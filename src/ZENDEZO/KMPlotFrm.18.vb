@@ -98,9 +98,8 @@ Partial Public NotInheritable Class KMPlotFrm
                 Me.Plot.Legend.SymbolLabels(0).TxT = Me._textLineData.Clone()
 
             Case 31, 33
-                ' The text of symbol labels is indexed by list position plus one, with no mapping
-                ' array.
-                Me.Plot.Legend.SymbolLabels(GetCheckedList2().SelectedIndex + 1).TxT = Me._textLineData.Clone()
+                ' The text of symbol labels is indexed through _intArrayB, as the titles are.
+                Me.Plot.Legend.SymbolLabels(Me._intArrayB(GetCheckedList2().SelectedIndex + 1)).TxT = Me._textLineData.Clone()
 
             Case 34
                 Me.Plot.Legend.Label2 = Me._textLineData.Clone()

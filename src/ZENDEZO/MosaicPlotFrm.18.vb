@@ -98,9 +98,8 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 MosaicPlot.Legend.SymbolLabels(0).TxT = TextLineData.Clone
 
             Case 31, 33 'Legend Side Break Text
-                ' This branch uses the list position plus one directly as the SymbolLabels slot,
-                ' without any mapping array.
-                MosaicPlot.Legend.SymbolLabels(GetCheckedListBox28().SelectedIndex + 1).TxT = TextLineData.Clone
+                ' The SymbolLabels slot comes from _sLabIndexMap, as in the title branch.
+                MosaicPlot.Legend.SymbolLabels(_sLabIndexMap(GetCheckedListBox28().SelectedIndex + 1)).TxT = TextLineData.Clone
 
             Case 34
                 MosaicPlot.Legend.Label2 = TextLineData.Clone

@@ -70,9 +70,9 @@ Partial Public NotInheritable Class ParetoFrm
             Case 30, 32
                 _barChart.Legend.SymbolLabels(0).TxT = CType(_textLine.Clone, TextLineStructure)
             Case 31, 33
-                ' The selected position plus one is used directly as the SymbolLabels index. Slot
-                ' 0 is the shared entry restored by cases 30 and 32.
-                _barChart.Legend.SymbolLabels(ParetoCheckedList01.SelectedIndex + 1).TxT = CType(_textLine.Clone, TextLineStructure)
+                ' _intArray3 maps the selected position to the SymbolLabels index, as in the edit
+                ' (CurrentStep 31, 33) and in cases 41 and 42. Slot 0 is restored by cases 30 and 32.
+                _barChart.Legend.SymbolLabels(_intArray3(ParetoCheckedList01.SelectedIndex + 1)).TxT = CType(_textLine.Clone, TextLineStructure)
 
             Case 34
                 _barChart.Legend.Label2 = CType(_textLine.Clone, TextLineStructure)

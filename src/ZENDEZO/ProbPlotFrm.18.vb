@@ -76,10 +76,9 @@ Namespace ZENDEZO
                 Case 30, 32
                     _probPlot.Legend.SymbolLabels(0).TxT = CType(_textLines.Clone, LegendStructures.TextLineStructure)
                 Case 31, 33
-                    ' Here list position plus one is used directly as the SymbolLabels index, with
-                    ' no mapping array. With no selection it resolves to slot 0, the same slot
-                    ' reset by codes 30 and 32.
-                    _probPlot.Legend.SymbolLabels(GetCheckedListBox2().SelectedIndex + 1).TxT = CType(_textLines.Clone, LegendStructures.TextLineStructure)
+                    ' The SymbolLabels slot comes from _sLabIndexes, the same map that codes 41 and 42
+                    ' use, so the same selection reaches the same slot.
+                    _probPlot.Legend.SymbolLabels(_sLabIndexes(GetCheckedListBox2().SelectedIndex + 1)).TxT = CType(_textLines.Clone, LegendStructures.TextLineStructure)
                 Case 34
                     _probPlot.Legend.Label2 = CType(_textLines.Clone, LegendStructures.TextLineStructure) 'Legend line one
                 Case 35, 36 'group lines

@@ -95,7 +95,7 @@ Partial Public NotInheritable Class RosePlotFrm
                 _rosePlot.Legend.SymbolLabels(0).TxT = CType(TextLineData.Clone(), LegendStructures.TextLineStructure)
             Case 31, 33
                 ' Entry 0 belongs to cases 30 and 32, so list position 0 edits entry 1.
-                _rosePlot.Legend.SymbolLabels(CheckedListBox1().SelectedIndex + 1).TxT = CType(TextLineData.Clone(), LegendStructures.TextLineStructure)
+                _rosePlot.Legend.SymbolLabels(_indexesB(CheckedListBox1().SelectedIndex + 1)).TxT = CType(TextLineData.Clone(), LegendStructures.TextLineStructure)
                 'Title of Legend Labels
             Case 34
                 _rosePlot.Legend.Label2 = CType(TextLineData.Clone(), LegendStructures.TextLineStructure)

@@ -85,7 +85,7 @@ Partial Class ScatterPlot3DFrm
             Case 30, 32
                 Plot.Legend.SymbolLabels(0).TxT = _textLineStructure.Clone()
             Case 31, 33
-                Plot.Legend.SymbolLabels(GetCheckedListBoxNc2().SelectedIndex + 1).TxT = _textLineStructure.Clone()
+                Plot.Legend.SymbolLabels(_intArray2(GetCheckedListBoxNc2().SelectedIndex + 1)).TxT = _textLineStructure.Clone()
             Case 34
                 Plot.Legend.Label2 = _textLineStructure.Clone()
             Case 35, 36

@@ -75,9 +75,8 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 			Case 30, 32
 				_scatterPlot.Legend.SymbolLabels(0).TxT = _textLineSettings.Clone()
 			Case 31, 33
-				' Here the list position plus one is used as the SLab slot directly. With no
-				' selection this gives slot 0, the slot written by codes 30 and 32.
-				_scatterPlot.Legend.SymbolLabels(CheckedList2.SelectedIndex + 1).TxT = _textLineSettings.Clone()
+				' The SLab slot comes from _sLabIndexes, as in codes 41 and 42.
+				_scatterPlot.Legend.SymbolLabels(_sLabIndexes(CheckedList2.SelectedIndex + 1)).TxT = _textLineSettings.Clone()
 			Case 34
 				_scatterPlot.Legend.Label2 = _textLineSettings.Clone()
 			Case 35, 36

@@ -115,12 +115,11 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 'Legend Labels
                 'X Group
                 _scatterPlot.Legend.SymbolLabels(0).TxT = CType(_textLineData.Clone, TextLineStructure)
-            ' Here the row plus one is the SymbolLabels slot itself, with no lookup table in
-            ' between. Row 0 writes slot 1.
+            ' The SymbolLabels slot comes from _sLabIndexes, as in codes 41 and 42.
             Case 31, 33
                 'Legend Aabels
                 'Symbol Group
-                _scatterPlot.Legend.SymbolLabels(XVariableListBox.SelectedIndex + 1).TxT = CType(_textLineData.Clone, TextLineStructure)
+                _scatterPlot.Legend.SymbolLabels(_sLabIndexes(XVariableListBox.SelectedIndex + 1)).TxT = CType(_textLineData.Clone, TextLineStructure)
             Case 34
                 'Legend Text second row 
                 _scatterPlot.Legend.Label2 = CType(_textLineData.Clone, TextLineStructure)
@@ -139,8 +138,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 'Legend Aabels
                 'Size Group
                 _scatterPlot.Legend.ValueLabels2(_vLabIndexes(YVariableListBox.SelectedIndex + 1)).Title = CType(_textLineData.Clone, TextLineStructure)
-            ' The Title slot for the symbol group goes through _sLabIndexes, so it is found by a
-            ' lookup table and not by the row plus one as in codes 31 and 33.
+            ' The Title slot for the symbol group goes through _sLabIndexes, as in codes 31 and 33.
             Case 41, 42
                 'Legend Aabels
                 'Symbol Group

@@ -75,7 +75,7 @@ Partial Public Class SurfacePlot3DFrm
 			Case 30, 32
 				SurfacePlot.Legend.SymbolLabels(0).TxT = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
 			Case 31, 33
-				SurfacePlot.Legend.SymbolLabels(GetCheckedListBox44().SelectedIndex + 1).TxT = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
+				SurfacePlot.Legend.SymbolLabels(_sLabIndexMap(GetCheckedListBox44().SelectedIndex + 1)).TxT = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
 			Case 34
 				SurfacePlot.Legend.Label2 = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
 			' Title edits for value and symbol labels go through the index maps, so a list row may

@@ -87,9 +87,9 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 _violinPlot.Legend.SymbolLabels(0).TxT = CType(TextLineParms.Clone(), TextLineStructure)
 
             Case 31, 33
-                ' This case indexes SLab with the row plus one and no map, so row 3 resets
-                ' SLab(4). The Title case for SLab, steps 41 and 42, goes through _sLabIndexMap.
-                _violinPlot.Legend.SymbolLabels(GetCheckedListBox01().SelectedIndex + 1).TxT = CType(TextLineParms.Clone(), TextLineStructure)
+                ' This case indexes SLab through _sLabIndexMap, as the Title case for SLab, steps
+                ' 41 and 42, does.
+                _violinPlot.Legend.SymbolLabels(_sLabIndexMap(GetCheckedListBox01().SelectedIndex + 1)).TxT = CType(TextLineParms.Clone(), TextLineStructure)
 
             Case 34
                 _violinPlot.Legend.Label2 = CType(TextLineParms.Clone(), TextLineStructure)
