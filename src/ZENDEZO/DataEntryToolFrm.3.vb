@@ -259,13 +259,14 @@ Partial Public NotInheritable Class DataEntryToolFrm
 	End Sub
 
 	Private Function MeasureHeaderWidth() As Single
-		Dim g As Graphics = Me.CreateGraphics()
-		Dim varNameString As Integer
-		Dim i As Integer
-		For i = 1 To _fieldCount
-			varNameString = SpecialFunctions.MeasureWidth(varNameString, _fieldIndexes(i))
-		Next
-		Return g.MeasureString(CStr(varNameString), GridSheet.RowHeader.DefaultStyle.Font).Width + ImageFactory.ScaleForDpi(16)
+		Using g As Graphics = Me.CreateGraphics()
+			Dim varNameString As Integer
+			Dim i As Integer
+			For i = 1 To _fieldCount
+				varNameString = SpecialFunctions.MeasureWidth(varNameString, _fieldIndexes(i))
+			Next
+			Return g.MeasureString(CStr(varNameString), GridSheet.RowHeader.DefaultStyle.Font).Width + ImageFactory.ScaleForDpi(16)
+		End Using
 	End Function
 
 	Private Sub ClearUndoHistory()
