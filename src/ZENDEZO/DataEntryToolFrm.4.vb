@@ -31,9 +31,10 @@ Partial Public NotInheritable Class DataEntryToolFrm
 
                     ' Jumps to the last non-empty row, but only while it lies within LastRowIndex.
                     Case NavigationType.Failed
-                        _currentRow = ProcDataHelpers.GetNonEmptyRowCount()
+                        Dim lastRow As Integer = ProcDataHelpers.GetNonEmptyRowCount()
 
-                        If _currentRow <= GlobalSettings.LastRowIndex Then
+                        If lastRow <= GlobalSettings.LastRowIndex Then
+                            _currentRow = lastRow
                             OnCountChanged(_currentRow)
                         End If
                 End Select
