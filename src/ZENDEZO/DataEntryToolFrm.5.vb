@@ -28,6 +28,7 @@ Partial Public NotInheritable Class DataEntryToolFrm
 			' Sized to the largest possible count for now, then trimmed to _fieldCount once the
 			' selections are read.
 			ReDim _fieldIndexes(GlobalSettings.FirstRowIndex)
+			_fieldCount = 0
 			
 			For iSel = 1 To fpSpr.Models.Selection.Count
 				crlSelected = fpSpr.GetSelection(iSel - 1)
@@ -47,7 +48,6 @@ Partial Public NotInheritable Class DataEntryToolFrm
 					iRowCol = crlSelected.ColumnCount
 				End If
 				
-				_fieldCount = 0
 				
 				'Add the selected columns to an array for better use later
 				For jCol = 1 To iRowCol
