@@ -269,6 +269,7 @@ Partial Public NotInheritable Class DblDendroFrm
 				GlobalSettings.CategoryNameFormat = PathHelper.CShrtPath(.FileName)
 				myStream = New IO.StreamReader(Fil1.FileName)
 				sInput = myStream.ReadToEnd
+				myStream.Close()
 				' FromStorageText reverses the ToStorageText used in SaveFileClick.
 				_dendroStructure.LoadFields(FormatTextConverter.FromStorageText(sInput))
 				_lineIndex = 1
@@ -278,7 +279,6 @@ Partial Public NotInheritable Class DblDendroFrm
 					_lineIndex = 0
 				End Try
 				StartBackgroundWork()
-				myStream.Close()
 			End If
 		End With
 		

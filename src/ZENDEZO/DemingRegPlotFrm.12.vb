@@ -288,6 +288,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 
 				sr = New StreamReader(.FileName)
 				s = sr.ReadToEnd()
+				sr.Close()
 
 				' The input's subtype is assigned first, so ParseSettings runs with it already set
 				' on the plot.
@@ -304,8 +305,6 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 				End Try
 
 				CheckFormCode()
-
-				sr.Close()
 			End If
 		End With
 

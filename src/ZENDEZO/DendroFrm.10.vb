@@ -163,6 +163,7 @@ Partial Public NotInheritable Class DendroFrm
                 GlobalSettings.CategoryNameFormat = PathHelper.StripFileName(.FileName)
                 TextFileReader = New StreamReader(.FileName)
                 FileText = TextFileReader.ReadToEnd
+                TextFileReader.Close()
                 ' File text passes through DecodeText before LoadFields; saving uses EncodeText on
                 ' the serialized settings, so a file only loads back through this pair.
                 Call _dendro.LoadFields(FormatTextConverter.DecodeText(FileText))
@@ -175,7 +176,6 @@ Partial Public NotInheritable Class DendroFrm
                 End Try
 
                 Call RunAnalysis()
-                TextFileReader.Close()
 
             End If
 
