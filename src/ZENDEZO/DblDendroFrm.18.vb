@@ -81,9 +81,9 @@ Partial Public NotInheritable Class DblDendroFrm
             Case 30, 32
                 _dendroStructure.Legend.SymbolLabels(0).TxT = CType(_textLineSettings.Clone, TextLineStructure)
             Case 31, 33
-                ' Symbol label text is indexed by list position plus one directly, while the
-                ' symbol title further down goes through _rowClusterIds.
-                _dendroStructure.Legend.SymbolLabels(GetCheckedListBox19().SelectedIndex + 1).TxT = CType(_textLineSettings.Clone, TextLineStructure)
+                ' Symbol label text goes through _rowClusterIds at list position plus one, as the
+                ' symbol title further down does.
+                _dendroStructure.Legend.SymbolLabels(_rowClusterIds(GetCheckedListBox19().SelectedIndex + 1)).TxT = CType(_textLineSettings.Clone, TextLineStructure)
             Case 34
                 _dendroStructure.Legend.Label2 = CType(_textLineSettings.Clone, TextLineStructure)
 
