@@ -345,6 +345,7 @@ Partial Public NotInheritable Class DblDendroFrm
         Dim isChecked As Boolean
         ' The list position is shifted by one and passed through GroupOrder, so the displayed
         ' order of groups can differ from their storage order in GLab.
+        If GetCheckedListBox21().SelectedIndex < 0 Then Exit Sub
         Dim groupIndex As Integer = _dendroStructure.Legend.GroupOrder(GetCheckedListBox21().SelectedIndex + 1)
         isChecked = GetCheckedListBox21().GetItemChecked(GetCheckedListBox21().SelectedIndex)
         With _dendroStructure.Legend.GroupLabels(groupIndex)
@@ -404,6 +405,7 @@ Partial Public NotInheritable Class DblDendroFrm
     Private Sub OnLineSelected(ByVal sender As Object, ByVal e As EventArgs)
         Dim isChecked As Boolean
         Dim lineIndex As Integer = GetCheckedListBox23().SelectedIndex
+        If lineIndex < 0 Then Exit Sub
         isChecked = GetCheckedListBox23().GetItemChecked(lineIndex)
         ' Lines are stored from index 1, so list position 0 is Line(1). The item's check state is
         ' saved into Active.

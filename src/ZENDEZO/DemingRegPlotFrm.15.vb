@@ -20,6 +20,7 @@ Partial Public Class DemingRegPlotFrm
 
       ' The list starts at 0 and GroupOrder at 1, so row 0 reads GroupOrder(1), which gives the
       ' GLab slot. The list order can therefore differ from the slot order.
+      If GetCheckedListBox04().SelectedIndex < 0 Then Exit Sub
       PlotCount = Plot.Legend.GroupOrder(GetCheckedListBox04().SelectedIndex + 1)
       GroupOn = GetCheckedListBox04().GetItemChecked(GetCheckedListBox04().SelectedIndex)
       ' The checked state is written into Show before the other settings are copied to the
@@ -78,6 +79,7 @@ Partial Public Class DemingRegPlotFrm
       Dim LineUse, Lineno As Integer, LineActive As Boolean
 
       LineUse = GetCheckedListBox05().SelectedIndex
+      If LineUse < 0 Then Exit Sub
       LineActive = GetCheckedListBox05().GetItemChecked(LineUse)
 
       Lineno = LineUse + 1
