@@ -374,7 +374,7 @@ Partial Public NotInheritable Class DblDendroFrm
 	Private Sub ArrangeControls()
 
 		For Each TC As TabPage In MainTabs.TabPages
-			For Each C As Control In TC.Controls
+			For Each C As Control In New System.Collections.ArrayList(TC.Controls)
 				Me.SecondaryBorder.Controls.Add(C)
 			Next
 		Next
