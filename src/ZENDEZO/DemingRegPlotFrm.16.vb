@@ -97,7 +97,7 @@ Namespace ZENDEZO
                 ComboBoxSlot06.Tag = 1274
                 ComboBox5.Tag = 1274
                 ComboBox4.Tag = 1274
-                CheckBox1B.Tag = 1274
+                ComboBox3A.Tag = 1274
                 ComboBox2A.Tag = 1274
             End If
             BindComboBoxText(ComboBoxSlot09, titleItems, Plot.Labs.Title1(2).Text)
