@@ -75,7 +75,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
             Case 30, 32
                 Plot.Legend.SymbolLabels(0).TxT = DirectCast(_textLine.Clone, TextLineStructure)
             Case 31, 33
-                Plot.Legend.SymbolLabels(GetCheckedListBox02().SelectedIndex + 1).TxT = DirectCast(_textLine.Clone, TextLineStructure)
+                Plot.Legend.SymbolLabels(_indexArrayB(GetCheckedListBox02().SelectedIndex + 1)).TxT = DirectCast(_textLine.Clone, TextLineStructure)
             Case 34
                 Plot.Legend.Label2 = DirectCast(_textLine.Clone, TextLineStructure)
             Case 35, 36
