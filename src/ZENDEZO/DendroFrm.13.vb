@@ -73,9 +73,9 @@ Partial Public NotInheritable Class DendroFrm
 			Case 30, 32
 				_dendro.Legend.SymbolLabels(0).TxT = CType(TextLineSettings.Clone(), LegendStructures.TextLineStructure)
 			Case 31, 33
-				' The first list's position plus one is used directly as the SymbolLabels index,
-				' with no order table.
-				_dendro.Legend.SymbolLabels(CheckedListFirst().SelectedIndex + 1).TxT = CType(TextLineSettings.Clone(), LegendStructures.TextLineStructure)
+				' The first list's position plus one goes through _dendroOrderC before it
+				' indexes SymbolLabels.
+				_dendro.Legend.SymbolLabels(_dendroOrderC(CheckedListFirst().SelectedIndex + 1)).TxT = CType(TextLineSettings.Clone(), LegendStructures.TextLineStructure)
 			Case 34
 				_dendro.Legend.Label2 = CType(TextLineSettings.Clone(), LegendStructures.TextLineStructure)
 			Case 35 To 36
