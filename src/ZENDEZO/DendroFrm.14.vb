@@ -332,6 +332,7 @@ Partial Public NotInheritable Class DendroFrm
     Private Sub LoadLegendGroupSettings(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim show As Boolean
         Dim labNum As Integer
+        If CheckedListThird().SelectedIndex <= -1 Then Exit Sub
         ' The list row is mapped through GroupOrder, which is read 1-based: row 0 reads
         ' GroupOrder(1). The label number found there selects the GLab entry.
         labNum = _dendro.Legend.GroupOrder(CheckedListThird().SelectedIndex + 1)
@@ -368,6 +369,7 @@ Partial Public NotInheritable Class DendroFrm
     Private Sub LoadLineSettings(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim show As Boolean
         Dim labNum As Integer
+        If CheckedListFourth().SelectedIndex <= -1 Then Exit Sub
         labNum = CheckedListFourth().SelectedIndex
         show = CheckedListFourth().GetItemChecked(labNum)
         ' Lines are stored 1-based, so list row 0 is Line(1). Active is written back from the
