@@ -287,7 +287,7 @@ Public NotInheritable Class DescStatOptionsFrm
             End Select
         Else 'form was just loaded therefore visible state is based on whether a statistic is checked
             ' Not called from ItemCheck, so CheckedItems already reflects the final state here.
-            bool_exclude = (ctrl_checked0 Or ctrl_checked1 Or ctrl_checked2)
+            bool_exclude = (ctrl_checked0 Or ctrl_checked1 Or ctrl_checked2 Or ctrl_checked3 Or ctrl_checked4)
         End If
 
         Me.Spin_NumListItems.Visible = bool_exclude
