@@ -33,6 +33,7 @@ Partial Public NotInheritable Class HelpSystemUpdaterFrm
         ' LineCnt 0 and a one-element array.
         LineCnt = 0
         ReDim LineAry(LineCnt)
+        Dim FP As DataSession = Nothing
 
         Try
 
@@ -46,7 +47,7 @@ Partial Public NotInheritable Class HelpSystemUpdaterFrm
                 Exit Sub
             End If
 
-            Dim FP = New DataSession()
+            FP = New DataSession()
 
             Call FP.OpenFile(PathHelper.OpenMode.SSFSE_READONLY, IndexFile, False)
 
@@ -81,6 +82,7 @@ Partial Public NotInheritable Class HelpSystemUpdaterFrm
         Catch ex As Exception
             ' Any read failure discards the partial result without a message and leaves the same
             ' empty shape as a missing file.
+            If FP IsNot Nothing Then FP.Close()
             LineCnt = 0
             ReDim LineAry(LineCnt)
         End Try
