@@ -121,9 +121,9 @@ Public NotInheritable Class ExampleLoadFrm
         Me.SelectedSettingsPath = Me.listItems(Me.SettingsListBox.SelectedIndex + 1)
 
         ' SelectedSettingsName gets the full path and SelectedSettingsPath only the list entry.
-        ' ModuleName is appended with no separator, so base "B", entry "E" and module "M" give
-        ' "B\EM".
-        Me.SelectedSettingsName = Me.NewSearchFrmPath & "\" & Me.SelectedSettingsPath & ModuleName
+        ' The entry sits in the module folder the list came from, so base "B", module "M" and
+        ' entry "E" give "B\M\E".
+        Me.SelectedSettingsName = Me.NewSearchFrmPath & "\" & ModuleName & "\" & Me.SelectedSettingsPath
 
         Me.DialogResult = DialogResult.OK
 
