@@ -48,13 +48,14 @@ Public Class ExportSubsetFrm
 
         ' With no active filter the filter choice is hidden, so a saved filter choice falls back
         ' to all rows.
+        _columnSelection = GlobalSettings.CurrentDataSetInfo.ExportSubsetSelected
         If Not (GrdFrm._groupByDefinition.FilterDefined And GrdFrm._groupByDefinition.FilterActive) Then
             RB_SubsetRows.Top = RB_SubsetRowsFilter.Top
             RB_SubsetRowsFilter.Visible = False
 
-            If (GlobalSettings.CurrentDataSetInfo.ExportSubsetSelected = AppEnums.DefaultChoice.On) Then
+            If (_columnSelection = AppEnums.DefaultChoice.On) Then
                 'set it to do all of the rows
-                GlobalSettings.CurrentDataSetInfo.ExportSubsetSelected = AppEnums.DefaultChoice.Off
+                _columnSelection = AppEnums.DefaultChoice.Off
             End If
             ' RB_SubsetRows has already moved up, so the gap is 55 - 29 = 26. The row label, the
             ' text box and the form height (530 becomes 504) all shrink by that amount.
@@ -71,7 +72,6 @@ Public Class ExportSubsetFrm
         Label_Filter.Top = Label_RowTitle.Top
 
 
-        _columnSelection = GlobalSettings.CurrentDataSetInfo.ExportSubsetSelected
         _rowSelection = GlobalSettings.CurrentDataSetInfo.ExportColumnSubsetSelected
         ' Setting the text fires TextChanged before any radio button is checked. SetButtons at the
         ' end of Load replaces that early result.
