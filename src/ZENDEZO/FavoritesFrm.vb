@@ -72,7 +72,8 @@ Public NotInheritable Class FavoritesFrm
 
         If (FavoritesListBox.SelectedIndex = 0) Then
             BtnMoveUp.Enabled = False
-        ElseIf (FavoritesListBox.SelectedIndex = FavoritesListBox.Items.Count - 1) Then
+        End If
+        If (FavoritesListBox.SelectedIndex = FavoritesListBox.Items.Count - 1) Then
             BtnMoveDown.Enabled = False
         End If
     End Sub
