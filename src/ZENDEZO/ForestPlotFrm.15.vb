@@ -280,6 +280,7 @@ Partial Public NotInheritable Class ForestPlotFrm
                 GlobalSettings.CategoryNameFormat = PathHelper.ShortFileName(.FileName)
                 Dim stream As New System.IO.StreamReader(.FileName)
                 Dim XMLString As String = stream.ReadToEnd()
+                stream.Close()
 
                 ' The whole settings structure is replaced from the file, then the panels are
                 ' refilled so the controls show the loaded values.
@@ -293,8 +294,6 @@ Partial Public NotInheritable Class ForestPlotFrm
                 End Try
 
                 StartRedraw()
-
-                stream.Close()
             End If
         End With
     End Sub
