@@ -484,7 +484,7 @@ Partial Public NotInheritable Class ForestPlotFrm
         Dim eachPage As TabPage
         Dim eachControl As Control
         For Each eachPage In MainTabs.TabPages
-            For Each eachControl In eachPage.Controls
+            For Each eachControl In New System.Collections.ArrayList(eachPage.Controls)
                 FooterBorderPanel.Controls.Add(eachControl)
             Next
         Next
