@@ -154,7 +154,7 @@ Namespace ZENDEZO
                                         ' This spreads the Grp2 estimates evenly over step,
                                         ' starting at YMin. With the defaults (step 5, YMin -2.5)
                                         ' and 3 Grp2s, Y is -2.47, 0.03 and 2.53.
-                                        .Y = step_Renamed * (G - 1) / (PlotStructure.DataLimits.NumGrp2s - 1) + YMin + 0.03
+                                        .Y = step_Renamed * (G - 1) / Math.Max(PlotStructure.DataLimits.NumGrp2s - 1, 1) + YMin + 0.03
                                         ' The half-width grows slowly with G. For G=1 and ssd 1 it
                                         ' is ln 4, about 1.39, and for G=3 it is ln 6, about 1.79.
                                         .Z = Math.Log(G + 3) / ssd ' using log to make CIs narrow 
@@ -185,7 +185,7 @@ Namespace ZENDEZO
 
                                             ssd = 5.0# / step_Renamed ' Compute a SD to create a reasonable range of CIs.
                                         End If
-                                        .Y = step_Renamed * (G - 1) / (PlotStructure.DataLimits.NumGrp2s - 1) + YMin + 0.03
+                                        .Y = step_Renamed * (G - 1) / Math.Max(PlotStructure.DataLimits.NumGrp2s - 1, 1) + YMin + 0.03
                                         .Z = Math.Log(G + 3) / ssd ' using log to make CIs narrow 
                                 End Select
                             End If
