@@ -91,7 +91,7 @@ Namespace ZENDEZO
 							Call AutoReportModule.Invoke(StringTable.ReadString(193426), 0, StringTable.ReadString(828110), 0, StringTable.ReadString(184868), 0, StringTable.ReadString(184912), 0, StringTable.ReadString(230634), 0, StringTable.ReadString(831137), 0, _report)
 							
 						Case 8, 9
-							If _looks(0).GSDesign = 5 Then
+							If _looks(0).GSDesign = 8 Then
 								_looks(0).AlternativeHypo = 2
 							End If
 							If _looks(0).AlternativeHypo = 2 Then
