@@ -71,8 +71,8 @@ Partial Public NotInheritable Class GSOnePoissonNI
                 If sig2 <= 0 Then sig2 = 1
                 _groupMean.Info(n) = 0
                 num = _looks(n).M1.N * _looks(n).M2.N
-                den = _looks(n).M2.N * sig1 * sig1 + _looks(n).M2.N * sig2 * sig2
-                ' A zero M2.N makes the denominator zero, and information is then left at 0.
+                den = _looks(n).M2.N * sig1 * sig1 + _looks(n).M1.N * sig2 * sig2
+                ' Zero counts in both arms make the denominator zero, and information is then left at 0.
                 If den > 0 Then
                     _groupMean.Info(n) = num / den
                 Else

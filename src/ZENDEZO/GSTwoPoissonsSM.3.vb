@@ -47,7 +47,7 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
                 If Sigma2 <= 0.0# Then Sigma2 = 1.0#
                 _meanType.Info(i) = 0.0#
                 Dim Numer As Double = _looks(i).M1.N * _looks(i).M2.N
-                Dim Denom As Double = _looks(i).M2.N * Sigma1 * Sigma1 + _looks(i).M2.N * Sigma2 * Sigma2
+                Dim Denom As Double = _looks(i).M2.N * Sigma1 * Sigma1 + _looks(i).M1.N * Sigma2 * Sigma2
                 If Denom > 0.0# Then
                     _meanType.Info(i) = Numer / Denom
                 Else
