@@ -148,7 +148,7 @@ Partial Public NotInheritable Class GSOnePoissonNI
                                    StringTable.ReadString(230634), 0,
                                    StringTable.ReadString(831137), 0, _report)
                     Case 8, 9
-                        If _looks(0).GSDesign = 5 Then _looks(0).AlternativeHypo = 2
+                        If _looks(0).GSDesign = 8 Then _looks(0).AlternativeHypo = 2
                         If _looks(0).AlternativeHypo = 2 Then
                             AutoReportModule.Invoke("", 0,
                                    StringTable.ReadString(1120710), 0,

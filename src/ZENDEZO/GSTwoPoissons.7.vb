@@ -75,7 +75,7 @@ Namespace ZENDEZO
                             AutoReportModule.Invoke(StringTable.ReadString(193426), 0, StringTable.ReadString(828110), 0, StringTable.ReadString(184868), 0, StringTable.ReadString(184912), 0, StringTable.ReadString(230634), 0, StringTable.ReadString(831137), 0, ReportSheet)
                         ' The header layout is the same as for designs 5/6.
                         Case 8, 9
-                            If _looks(0).GSDesign = 5 Then _looks(0).AlternativeHypo = 2
+                            If _looks(0).GSDesign = 8 Then _looks(0).AlternativeHypo = 2
                             If _looks(0).AlternativeHypo = 2 Then
                                 AutoReportModule.Invoke("", 0, StringTable.ReadString(1120710), 0, "", 0, "", 0, StringTable.ReadString(1120747), 0, ReportSheet)
                             Else

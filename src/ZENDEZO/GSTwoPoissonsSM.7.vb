@@ -86,7 +86,7 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
                         AutoReportModule.ApplyRulerJustifications(Rl, _output)
                         AutoReportModule.Invoke(StringTable.ReadString(193426), 0, StringTable.ReadString(828110), 0, StringTable.ReadString(184868), 0, StringTable.ReadString(184912), 0, StringTable.ReadString(230634), 0, StringTable.ReadString(831137), 0, _output)
                     Case 8, 9
-                        If _looks(0).GSDesign = 5 Then _looks(0).AlternativeHypo = 2
+                        If _looks(0).GSDesign = 8 Then _looks(0).AlternativeHypo = 2
                         If _looks(0).AlternativeHypo = 2 Then
                             AutoReportModule.Invoke("", 0, StringTable.ReadString(1120710), 0, "", 0, "", 0, StringTable.ReadString(1120747), 0, _output)
                         Else
