@@ -82,7 +82,7 @@ Partial Public NotInheritable Class GSOnePoissonSM
 
                 _meanType.Info(IP) = 0
                 N1IK = _lookTypes(IP).M1.N * _lookTypes(IP).M2.N
-                N2IK = _lookTypes(IP).M2.N * Sq1 * Sq1 + _lookTypes(IP).M2.N * Sq2 * Sq2
+                N2IK = _lookTypes(IP).M2.N * Sq1 * Sq1 + _lookTypes(IP).M1.N * Sq2 * Sq2
                 ' This guards against a zero denominator and leaves the information at zero.
                 If N2IK > 0 Then
                     _meanType.Info(IP) = N1IK / N2IK

@@ -60,7 +60,7 @@ Partial Public NotInheritable Class GSTwoProps
 				
 				MeanResults.Info(Stg) = 0
 				Dum1 = _looks(Stg).M1.N * _looks(Stg).M2.N
-				Dum2 = _looks(Stg).M2.N * Sig1 * Sig1 + _looks(Stg).M2.N * Sig2 * Sig2
+				Dum2 = _looks(Stg).M2.N * Sig1 * Sig1 + _looks(Stg).M1.N * Sig2 * Sig2
 				
 				' Zero sample sizes give zero information rather than a division by zero.
 				If Dum2 > 0 Then
