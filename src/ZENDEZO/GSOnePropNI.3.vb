@@ -46,7 +46,7 @@ Partial Public NotInheritable Class GSOnePropNI
                 _meanType.Info(i) = 0 : ProdN = _looks(i).M1.N * _looks(i).M2.N
                 ' With both N at 50 and both sigmas 1.0, the denominator is 100 and Info is 2500 /
                 ' 100 = 25.
-                StrCnt = _looks(i).M2.N * TempSum * TempSum + _looks(i).M2.N * StrCnt * StrCnt
+                StrCnt = _looks(i).M2.N * TempSum * TempSum + _looks(i).M1.N * StrCnt * StrCnt
                 If StrCnt > 0.0 Then _meanType.Info(i) = ProdN / StrCnt Else _meanType.Info(i) = 0
             Next i
         Else
