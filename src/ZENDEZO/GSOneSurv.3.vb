@@ -79,7 +79,7 @@ Partial Public NotInheritable Class GSOneSurv
 
                 Dim NuTemp, DeTemp As Double
                 NuTemp = Looks(Stg).M1.N * Looks(Stg).M2.N
-                DeTemp = Looks(Stg).M2.N * Sigma1 * Sigma1 + Looks(Stg).M2.N * Sigma2 * Sigma2
+                DeTemp = Looks(Stg).M2.N * Sigma1 * Sigma1 + Looks(Stg).M1.N * Sigma2 * Sigma2
 
                 ' A zero denominator leaves the information at 0 rather than dividing.
                 If DeTemp > 0.0# Then
