@@ -323,7 +323,7 @@ Partial Public NotInheritable Class GSOneSurv
                             For JK = 1 To LastIndex - DosesDone
                                 ListOut = ListOut & StringTable.ReadString(1132600) & (DosesDone + JK).ToString & StringTable.ReadString(437982) & MissingCount(M, JK)
 
-                                If JK < LastIndex Then
+                                If JK < LastIndex - DosesDone Then
 
                                     ListOut = ListOut & StringTable.ReadString(193492)
 
