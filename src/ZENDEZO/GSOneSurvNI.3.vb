@@ -61,7 +61,7 @@ Namespace ZENDEZO
                     Me.MeanType.Info(j) = 0
 
                     Dim infonumer As Double = Me.Looks(j).M1.N * Me.Looks(j).M2.N
-                    Dim infodenom As Double = (Me.Looks(j).M2.N * sj2 * sj2) + (Me.Looks(j).M2.N * fj2 * fj2)
+                    Dim infodenom As Double = (Me.Looks(j).M2.N * sj2 * sj2) + (Me.Looks(j).M1.N * fj2 * fj2)
                     If infodenom > 0 Then
                         Me.MeanType.Info(j) = infonumer / infodenom
                     Else
