@@ -270,6 +270,7 @@ Partial Public NotInheritable Class GSOneSurvSM
 
                         ' Sum of failures across the remaining looks of this effect; any failure
                         ' adds a note listing the count per look.
+                        TotalFail = 0
                         For k1 = 1 To NumLooks - DelNum
                             TotalFail += FailCount(Del2, k1)
                         Next k1
@@ -279,9 +280,10 @@ Partial Public NotInheritable Class GSOneSurvSM
                             AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1132402), 0, _reportState, 3)
                             ' Builds one text entry per remaining look, labelled with the absolute
                             ' look number DelNum + j1 and that look's failure count.
+                            CountStr = ""
                             For j1 = 1 To NumLooks - DelNum
                                 CountStr = CountStr & StringTable.ReadString(1132600) & (DelNum + j1).ToString() & StringTable.ReadString(437982) & CStr(FailCount(Del2, j1))
-                                If j1 < NumLooks Then
+                                If j1 < NumLooks - DelNum Then
                                     CountStr &= StringTable.ReadString(193492)
                                 End If
                             Next j1

@@ -385,7 +385,7 @@ Namespace ZENDEZO
                                     ' Each entry names the actual look number, k0 + w2, paired
                                     ' with its failure count.
                                     CrashText = CrashText & StringTable.ReadString(1132600) & (k0 + w2).ToString & StringTable.ReadString(437982) & NumHiP(DelSp, w2)
-                                    If w2 < LastIndex Then
+                                    If w2 < LastIndex - k0 Then
                                         CrashText &= StringTable.ReadString(193492)
                                     End If
                                 Next

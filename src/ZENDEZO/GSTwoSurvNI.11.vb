@@ -335,6 +335,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_accrualStage, 0), 0, _report, 3)
                         AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_exportScale, _isExportEnabled, StringTable.ReadString(532631)), 0, _report, 3)
 
+                        NoEventTotal = 0
                         For LookIdx = 1 To LookCount - StudyNum
                             NoEventTotal = NoEventTotal + NoEventCount(DelIdx, LookIdx)
                         Next LookIdx
@@ -342,6 +343,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
                         If NoEventTotal > 0 Then
                             AutoReportModule.AppendFormattedNumber("", 0, _report, 3)
                             AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1132402), 0, _report, 3)
+                            NoEventText = ""
                             For LookIdx = 1 To LookCount - StudyNum
                                 NoEventText = NoEventText & StringTable.ReadString(1132600) & (StudyNum + LookIdx).ToString & StringTable.ReadString(437982) & CStr(NoEventCount(DelIdx, LookIdx))
                                 If LookIdx < LookCount - StudyNum Then

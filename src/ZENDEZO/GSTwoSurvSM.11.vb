@@ -293,7 +293,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 							AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1132402), 0, _report, 3)
 							For K = 1 To LookCount - R
 								RejectStr = RejectStr & StringTable.ReadString(1132600) & (R + K).ToString() & StringTable.ReadString(437982) & CStr(RejectCount(DelNum, K))
-								If (K < LookCount) Then
+								If (K < LookCount - R) Then
 									RejectStr &= StringTable.ReadString(193492)
 								End If
 							Next
