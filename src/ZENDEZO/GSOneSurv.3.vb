@@ -221,6 +221,7 @@ Partial Public NotInheritable Class GSOneSurv
 
         With Looks(Looks(0).NumStages)
             ReDim .InfoPropsAct(Looks(0).NumStages)
+            ReDim .InfoPropsActTime(Looks(0).NumStages)
             ReDim .InfoVal(Looks(0).NumStages)
             ReDim .InfoMaxVal(Looks(0).NumStages)
             ReDim .N1(Looks(0).NumStages)

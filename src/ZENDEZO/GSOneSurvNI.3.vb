@@ -194,9 +194,9 @@ Namespace ZENDEZO
             Next k
 
             ' The last look is rebuilt from fresh arrays and stays all zero unless the trial
-            ' reached its final stage. InfoPropsActTime is not reallocated, so its existing array
-            ' must already hold NumStages + 1 entries.
+            ' reached its final stage.
             Me.Looks(Me.Looks(0).NumStages).InfoPropsAct = New Double(Me.Looks(0).NumStages) {}
+            Me.Looks(Me.Looks(0).NumStages).InfoPropsActTime = New Double(Me.Looks(0).NumStages) {}
             Me.Looks(Me.Looks(0).NumStages).InfoVal = New Double(Me.Looks(0).NumStages) {}
             Me.Looks(Me.Looks(0).NumStages).InfoMaxVal = New Double(Me.Looks(0).NumStages) {}
             Me.Looks(Me.Looks(0).NumStages).N1 = New Double(Me.Looks(0).NumStages) {}

@@ -55,7 +55,7 @@ Partial Public NotInheritable Class GSOneSurvSM
                 'Note: This table would not occur if the planning used EvenSpacing
                 MeanModel.Info(StageI) = 0
                 Dim NumEventsMultiplication As Double = Looks(StageI).M1.N * Looks(StageI).M2.N
-                Dim SampleSizeAddition As Double = Looks(StageI).M2.N * Sigma1 * Sigma1 + Looks(StageI).M2.N * Sigma2 * Sigma2
+                Dim SampleSizeAddition As Double = Looks(StageI).M2.N * Sigma1 * Sigma1 + Looks(StageI).M1.N * Sigma2 * Sigma2
                 ' A zero denominator leaves the information at 0 instead of dividing by zero.
                 If SampleSizeAddition > 0 Then
                     MeanModel.Info(StageI) = NumEventsMultiplication / SampleSizeAddition
@@ -250,6 +250,7 @@ Partial Public NotInheritable Class GSOneSurvSM
         With Looks(Looks(0).NumStages)
             'Calculate the renewed looks
             ReDim .InfoPropsAct(Looks(0).NumStages)
+            ReDim .InfoPropsActTime(Looks(0).NumStages)
             ReDim .InfoVal(Looks(0).NumStages)
             ReDim .InfoMaxVal(Looks(0).NumStages)
             ReDim .N1(Looks(0).NumStages)

@@ -183,6 +183,7 @@ Partial Public NotInheritable Class GSTwoSurv
         Next
         '-- Modifications for the final stage
         ReDim _looks(_looks(0).NumStages).InfoPropsAct(_looks(0).NumStages)
+        ReDim _looks(_looks(0).NumStages).InfoPropsActTime(_looks(0).NumStages)
         ReDim _looks(_looks(0).NumStages).InfoVal(_looks(0).NumStages)
         ReDim _looks(_looks(0).NumStages).InfoMaxVal(_looks(0).NumStages)
         ReDim _looks(_looks(0).NumStages).N1(_looks(0).NumStages)

@@ -263,9 +263,9 @@ Partial Public NotInheritable Class GSTwoSurvNI
         'initialize the new added arrays in the final stage
         With _looks(_looks(0).NumStages)
             ' The final look is filled only when the trial stops at the last stage; otherwise
-            ' these arrays stay zero. InfoPropsActTime is not reallocated here, so it must already
-            ' hold NumStages + 1 entries.
+            ' these arrays stay zero.
             ReDim .InfoPropsAct(_looks(0).NumStages)
+            ReDim .InfoPropsActTime(_looks(0).NumStages)
             ReDim .InfoVal(_looks(0).NumStages)
             ReDim .InfoMaxVal(_looks(0).NumStages)
             ReDim .N1(_looks(0).NumStages)

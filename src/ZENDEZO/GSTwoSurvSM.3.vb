@@ -181,6 +181,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
         'Last Look
         With _looks(_looks(0).NumStages)
             ReDim .InfoPropsAct(_looks(0).NumStages)
+            ReDim .InfoPropsActTime(_looks(0).NumStages)
             ReDim .InfoVal(_looks(0).NumStages)
             ReDim .InfoMaxVal(_looks(0).NumStages)
             ReDim .N1(_looks(0).NumStages)
