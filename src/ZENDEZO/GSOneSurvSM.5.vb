@@ -100,7 +100,7 @@ Partial Public NotInheritable Class GSOneSurvSM
             AutoReportModule.Invoke(StringTable.ReadString(193426), 0, StringTable.ReadString(294819), 0, StringTable.ReadString(184868), 0, StringTable.ReadString(184912), 0, StringTable.ReadString(193483), 0, StringTable.ReadString(230634), 0, StringTable.ReadString(831137), 0, _reportState)
 
           Case 8, 9
-            If Looks(0).GSDesign = 5 Then
+            If Looks(0).GSDesign = 8 Then
               Looks(0).AlternativeHypo = 2
             End If
             AutoReportModule.Invoke("", 0, "", 0, StringTable.ReadString(1119430), 0, _reportState)

@@ -116,7 +116,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 
                     Case 8, 9
 
-                        If _looks(0).GSDesign = 5 Then
+                        If _looks(0).GSDesign = 8 Then
                             _looks(0).AlternativeHypo = 2
                         End If
 
