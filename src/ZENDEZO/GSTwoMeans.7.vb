@@ -102,7 +102,7 @@ Partial Public NotInheritable Class GSTwoMeans
                     Case 8, 9
                         ' SEQUENTAL
                         'matching uses power always on top
-                        If _looks(0).GSDesign = 5 Then _looks(0).AlternativeHypo = 2
+                        If _looks(0).GSDesign = 8 Then _looks(0).AlternativeHypo = 2
                         If _looks(0).AlternativeHypo = 2 Then
                             Call AutoReportModule.Invoke("", 0, StringTable.ReadString(1120710), 0, "", 0, "", 0, StringTable.ReadString(1120747), 0, Report)
                         Else

@@ -87,7 +87,7 @@ Partial Public NotInheritable Class GSTwoMeansT
                             Call AutoReportModule.ApplyRulerJustifications(tbOut2, _report)
                             Call AutoReportModule.Invoke(StringTable.ReadString(193426), 0, StringTable.ReadString(294819), 0, StringTable.ReadString(184868), 0, StringTable.ReadString(184912), 0, StringTable.ReadString(230634), 0, StringTable.ReadString(831137), 0, _report)
                         Case 8, 9
-                            If _looks(0).GSDesign = 5 Then _looks(0).AlternativeHypo = 2
+                            If _looks(0).GSDesign = 8 Then _looks(0).AlternativeHypo = 2
                             Call AutoReportModule.Invoke("", 0, "", 0, StringTable.ReadString(1119430), 0, _report)
                             If _looks(0).AlternativeHypo = 2 Then
                                 Call AutoReportModule.Invoke("", 0, StringTable.ReadString(585205), 0, StringTable.ReadString(1119467), 0, "", 0, StringTable.ReadString(1119518), 0, "", 0, StringTable.ReadString(193437), 0, _report)

@@ -63,7 +63,7 @@ Partial Public NotInheritable Class GSTwoMeansTNI
                         AutoReportModule.Invoke(StringTable.ReadString(193426), 0, StringTable.ReadString(294819), 0, StringTable.ReadString(184868), 0, StringTable.ReadString(184912), 0, StringTable.ReadString(230634), 0, StringTable.ReadString(831137), 0, _heType)
 
                     Case 8, 9
-                        If _looks(0).GSDesign = 5 Then
+                        If _looks(0).GSDesign = 8 Then
                             _looks(0).AlternativeHypo = 2
                         End If
                         AutoReportModule.Invoke("", 0, "", 0, StringTable.ReadString(1119430), 0, _heType)
