@@ -59,7 +59,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
 				End If
                 Me._meanSettings.Info(Kloop) = 0.0
                 rmpnumerator = _looks(Kloop).M1.N * _looks(Kloop).M2.N
-                rmpdenom = _looks(Kloop).M2.N * sig1 * sig1 + _looks(Kloop).M2.N * sig2 * sig2
+                rmpdenom = _looks(Kloop).M2.N * sig1 * sig1 + _looks(Kloop).M1.N * sig2 * sig2
                 ' This guard stops the division when the sample sizes are zero.
                 If rmpdenom > 0.0 Then
 					Me._meanSettings.Info(Kloop) = rmpnumerator / rmpdenom
@@ -103,8 +103,8 @@ Partial Public NotInheritable Class GSTwoMeansNI
 		'Compute the relative allocation
 		Dim ratiokto1 As Double
 
-		' This is the ratio of group 2 to group 1, and it needs a nonzero group 1 size.
-		ratiokto1 = _looks(0).N2(0) / _looks(0).N1(0)
+		' This is the ratio of group 1 to group 2, and it needs a nonzero group 2 size.
+		ratiokto1 = _looks(0).N1(0) / _looks(0).N2(0)
 		Dim rmpi As Double
 		Dim rmpm As Double
 		Dim rmpm0 As Double
