@@ -111,8 +111,8 @@ Partial Public NotInheritable Class GSTwoMeansSM
         'Asymotic Information proportions.
         '********************************************************
         Dim RMeans As Double
-        ' These are Doubles, so a zero N1(0) gives Infinity or NaN here rather than an exception.
-        RMeans = _looks(0).N2(0) / _looks(0).N1(0)
+        ' These are Doubles, so a zero N2(0) gives Infinity or NaN here rather than an exception.
+        RMeans = _looks(0).N1(0) / _looks(0).N2(0)
         For STAGE = 1 To _looks(0).NumStages - 1
             With _looks(STAGE)
                 ReDim .InfoPropsAct(_looks(0).NumStages)
