@@ -25,9 +25,9 @@ Partial Public NotInheritable Class GSTwoMeans
 
         'Assign Maximum Stage as a Constant for All Other Stages
         _looks(0).InfoMaxVal(0) = _looks(0).InfoMaxVal(_looks(0).NumStages)
-        ' This is kept fixed for all projected looks. If N1(0) is zero the Double division gives
+        ' This is kept fixed for all projected looks. If N2(0) is zero the Double division gives
         ' Infinity or NaN rather than an exception.
-        ratio = _looks(0).N2(0) / _looks(0).N1(0)
+        ratio = _looks(0).N1(0) / _looks(0).N2(0)
         'CREATE OUTPUT FOR OTHER TABLES WITH INCREASING INFOMATION
         For stage = 1 To (_looks(0).NumStages - 1)
 

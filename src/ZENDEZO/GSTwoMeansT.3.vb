@@ -74,7 +74,7 @@ Partial Public NotInheritable Class GSTwoMeansT
             .InfoMaxVal(0) = .InfoMaxVal(_looks(0).NumStages)
 
             ' Using the Desired Ratio - calculate the Other Sample Sizes
-            tempholdRatio = _looks(0).N2(0) / _looks(0).N1(0)
+            tempholdRatio = _looks(0).N1(0) / _looks(0).N2(0)
         End With
 
         'Calculate the Sample Sizes and Information Amounts for all possible

@@ -53,7 +53,7 @@ Partial Public NotInheritable Class GSTwoMeansTNI
 			.InfoMaxVal(0) = .InfoMaxVal(_looks(0).NumStages)
 
 
-			Dim sampleRatio As Double = _looks(0).N2(0) / _looks(0).N1(0)
+			Dim sampleRatio As Double = _looks(0).N1(0) / _looks(0).N2(0)
 			For look = 1 To _looks(0).NumStages - 1
 				With _looks(look)
 					' ReDim clears earlier results, so every entry is rebuilt on each call. N1In
@@ -79,7 +79,7 @@ Partial Public NotInheritable Class GSTwoMeansTNI
 								.InfoVal(stage) = RENLEVO.InfoMaxVal(.Sig1Stg(stage), .Sig2Stg(stage), .N1(stage), .N2(stage))
 								.InfoMaxVal(stage) = _looks(0).InfoMaxVal(stage)
 								.FinalN2(stage) = .InfoMaxVal(stage) * (((.Sig1K(stage) ^ 2) / sampleRatio) + (.Sig2K(stage) ^ 2))
-								' The split between groups keeps the ratio N2(0) / N1(0) taken
+								' The split between groups keeps the ratio N1(0) / N2(0) taken
 								' from the planned totals.
 								.FinalN1(stage) = .FinalN2(stage) * sampleRatio
 								.InfoPropsAct(stage) = .InfoVal(stage) / .InfoMaxVal(stage)

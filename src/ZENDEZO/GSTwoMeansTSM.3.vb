@@ -60,7 +60,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
             ' Index 0 keeps the final stage's maximum information as the design total.
             .InfoMaxVal(0) = .InfoMaxVal(_looks(0).NumStages)
 
-            N2perN1 = _looks(0).N2(0) / _looks(0).N1(0)
+            N2perN1 = _looks(0).N1(0) / _looks(0).N2(0)
 
             For Ct As Integer = 1 To _looks(0).NumStages - 1
 

@@ -39,8 +39,8 @@ Partial Public NotInheritable Class GSTwoPoissons
         End With
 
         Dim Ratio As Double
-        ' N1(0) must be nonzero. Ratio is applied to every look's final sample sizes below.
-        Ratio = _looks(0).N2(0) / _looks(0).N1(0)
+        ' N2(0) must be nonzero. Ratio is applied to every look's final sample sizes below.
+        Ratio = _looks(0).N1(0) / _looks(0).N2(0)
         'Start counting Group for g = 1 to NumStages - 1
         'Calculate Info Values, Proportions, Final N1, Final N2,
         'and Remaining Proportions... then other N1's and N2's

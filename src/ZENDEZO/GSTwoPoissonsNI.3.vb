@@ -93,8 +93,8 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
                 .InfoVal(stage) = .InfoPropsAct(stage) * .InfoMaxVal(stage)
             Next
             .InfoMaxVal(0) = .InfoMaxVal(_looks(0).NumStages)
-            ' Allocation ratio, so N1(0) must be nonzero.
-            k1 = _looks(0).N2(0) / _looks(0).N1(0)
+            ' Allocation ratio, so N2(0) must be nonzero.
+            k1 = _looks(0).N1(0) / _looks(0).N2(0)
             'Do complete revision to each stage
             For stage = 1 To .NumStages - 1
                 ' Inside this block the dot refers to the look, so the design's stage count is

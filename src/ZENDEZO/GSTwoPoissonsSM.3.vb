@@ -78,8 +78,8 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
             ' Slot 0 holds the final stage's maximum information.
             .InfoMaxVal(0) = .InfoMaxVal(_looks(0).NumStages)
         End With
-        ' Later sample sizes are split between arms by this planned N2/N1 ratio.
-        Dim Ratio As Double = _looks(0).N2(0) / _looks(0).N1(0)
+        ' Later sample sizes are split between arms by this planned N1/N2 ratio.
+        Dim Ratio As Double = _looks(0).N1(0) / _looks(0).N2(0)
         For i = 1 To _looks(0).NumStages - 1
             With _looks(i)
                 ReDim .InfoPropsAct(_looks(0).NumStages)

@@ -100,7 +100,7 @@ Partial Public NotInheritable Class GSTwoProps
         End With
 
         'Recreate final table
-        Ratio = _looks(0).N2(0) / _looks(0).N1(0)
+        Ratio = _looks(0).N1(0) / _looks(0).N2(0)
 
         ' Only looks before the last are rebuilt here; the last look is handled afterwards.
         For Stg2 = 1 To _looks(0).NumStages - 1

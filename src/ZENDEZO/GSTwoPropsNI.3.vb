@@ -127,8 +127,8 @@ Namespace ZENDEZO
                 ' Slot 0 carries the maximum information of the last stage.
                 .InfoMaxVal(0) = .InfoMaxVal(_looks(0).NumStages)
             End With
-            ' The design's group ratio. With 100 and 200, Ratio is 2. It assumes N1(0) is nonzero.
-            Ratio = _looks(0).N2(0) / _looks(0).N1(0)
+            ' The design's group ratio. With 200 and 100, Ratio is 2. It assumes N2(0) is nonzero.
+            Ratio = _looks(0).N1(0) / _looks(0).N2(0)
             'Start J at 1 instead of 0, since _looks(0) was set above.
             For J = 1 To _looks(0).NumStages - 1
                 With _looks(J)

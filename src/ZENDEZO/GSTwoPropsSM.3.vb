@@ -89,7 +89,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
             .InfoMaxVal(0) = .InfoMaxVal(_looks(0).NumStages)
         End With
 
-        Dim r As Double = _looks(0).N2(0) / _looks(0).N1(0)
+        Dim r As Double = _looks(0).N1(0) / _looks(0).N2(0)
 
         For StageIndex As Integer = 1 To _looks(0).NumStages - 1
             With _looks(StageIndex)

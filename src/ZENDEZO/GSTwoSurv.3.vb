@@ -92,8 +92,8 @@ Partial Public NotInheritable Class GSTwoSurv
             Next I
             ' Slot 0 holds the maximum information of the last stage for later looks to read.
             .InfoMaxVal(0) = .InfoMaxVal(.NumStages)
-            ' Later projected sizes are split in this ratio, so N1(0) must be nonzero.
-            Ratio = _looks(0).N2(0) / _looks(0).N1(0)
+            ' Later projected sizes are split in this ratio, so N2(0) must be nonzero.
+            Ratio = _looks(0).N1(0) / _looks(0).N2(0)
         End With
         ' Only looks up to CurrentLook are filled. The last look is handled separately below.
         For J = 1 To _looks(0).NumStages - 1
@@ -153,7 +153,7 @@ Partial Public NotInheritable Class GSTwoSurv
                             D2 = PlotFrameLayout.ComputeDiscountedRatio(.Sig2K(I), Boundary2, Increment, MaxTime, _
                                             Precision, Epsilon, Tolerance)
                             ' With InfoMaxVal 10, D1 4, D2 2 and Ratio 2, FinalN2 = 10 * (2 + 2) =
-                            ' 40 and FinalN1 = 80, keeping the design's N2:N1 split.
+                            ' 40 and FinalN1 = 80, keeping the design's N1:N2 split.
                             .FinalN2(I) = .InfoMaxVal(I) * (D1 / Ratio + D2)
                             .FinalN1(I) = .FinalN2(I) * Ratio
 

@@ -145,7 +145,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
             'set the final max information equal to the last stage
             .InfoMaxVal(0) = .InfoMaxVal(.NumStages)
             'calculate k
-            TotKTemp = _looks(0).N2(0) / _looks(0).N1(0)
+            TotKTemp = _looks(0).N1(0) / _looks(0).N2(0)
         End With
 
         ' Each interim look j is rebuilt from stage values recorded up to j and projected after j,

@@ -94,8 +94,8 @@ Partial Public NotInheritable Class GSTwoSurvSM
         End With
         Dim N2N1 As Double
         Dim x2 As Double
-        ' N1(0) must be nonzero.
-        N2N1 = _looks(0).N2(0) / _looks(0).N1(0)
+        ' N2(0) must be nonzero.
+        N2N1 = _looks(0).N1(0) / _looks(0).N2(0)
         ' The last look is built separately below, so this loop covers interim rows only.
         For Look1 = 1 To _looks(0).NumStages - 1
             With _looks(Look1)
