@@ -1,6 +1,7 @@
 ''' <summary>
 ''' The forest-plot dialog (ForestPlotFrm): its add buttons for extra lines and extra symbol groups
-''' grow the plot's settings and list the new entries, numbered, in the dialog's lists.
+''' grow the plot's settings and list the new entries, numbered, in the dialog's lists; the
+''' contour plot's symbol-label text reset restores the label the list row names.
 ''' </summary>
 Public Class PlotSettingsTests
 
@@ -85,6 +86,34 @@ Public Class PlotSettingsTests
         LegendLayout.ValidateSymbolRefs(count, legend, symbols)
         Assert.Equal(1, count)
         Assert.Equal(1, symbols.Ref(1).Valid)
+    End Sub
+
+    <Fact>
+    Public Sub ContourSymbolLabelTextResetRestoresTheListedLabel()
+        ' Extra symbol references 1 and 3 are on and 2 is off, so the form lists labels 1 and 3
+        ' in its symbol-label list and selects label 3's row (PopulateRefSymbolList). The user
+        ' edits that label's text (code 33) and the text dialog hands back the saved text: label
+        ' 3 gets it back and label 2 is left alone.
+        Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+        Dim frm As ZENDEZO.ContourPlotFrm = AppHost.Forms.GetContourPlotFrm()
+        Try
+            ReDim frm.ContourPlot.Legend.SymbolLabels(3)
+            frm.ContourPlot.Legend.SymbolLabels(2).TxT.Text = "second"
+            frm.ContourPlot.Legend.SymbolLabels(3).TxT.Text = "edited"
+            frm.ContourPlot.ExtraSymbols.NumRefs = 3
+            ReDim frm.ContourPlot.ExtraSymbols.Ref(3)
+            frm.ContourPlot.ExtraSymbols.Ref(1).Active = 1
+            frm.ContourPlot.ExtraSymbols.Ref(3).Active = 1
+            GetType(ZENDEZO.ContourPlotFrm).GetMethod("PopulateRefSymbolList", flags).Invoke(frm, {3})
+            Assert.Equal(1, frm.CheckedList01.SelectedIndex)
+            GetType(ZENDEZO.ContourPlotFrm).GetField("OperationCode", flags).SetValue(frm, 33)
+            frm._textLineStructure.Text = "saved"
+            frm.ApplyContourPlotSetting()
+            Assert.Equal("saved", frm.ContourPlot.Legend.SymbolLabels(3).TxT.Text)
+            Assert.Equal("second", frm.ContourPlot.Legend.SymbolLabels(2).TxT.Text)
+        Finally
+            frm.Dispose()
+        End Try
     End Sub
 
     ''' <summary>The entries a list shows, top to bottom.</summary>
