@@ -376,7 +376,7 @@ Partial Public NotInheritable Class BarChartFrm
                     ' At least one line must remain, because adding a line clones the style of the
                     ' line before it. The same index is removed from Line and VLab so each line
                     ' keeps its own legend entry.
-                    If Chart.NumLines > 1 And lineIndex >= 0 Then
+                    If Chart.NumLines > 1 And lineIndex >= 1 Then
                         PlotFormFactory.RemoveArrayItem(Chart.NumLines, lineIndex, Chart.Line)
                         PlotFormFactory.RemoveArrayItem(Chart.Legend.NumVLab, lineIndex, Chart.Legend.ValueLabels2)
                         FillLineList(Chart.NumLines - 1)
@@ -403,7 +403,7 @@ Partial Public NotInheritable Class BarChartFrm
                     commentIndex = CheckedListBox102.SelectedIndex + 1
                     ' At least one comment must remain, because adding a comment clones the last
                     ' one.
-                    If Chart.Labs.NumComments > 1 And commentIndex >= 0 Then
+                    If Chart.Labs.NumComments > 1 And commentIndex >= 1 Then
                         PlotFormFactory.RemoveArrayItem(Chart.Labs.NumComments, commentIndex, Chart.Labs.Comments)
                         ' Passes the list position just above the removed comment.
                         FillCommentList(commentIndex - 1)
@@ -446,7 +446,7 @@ Partial Public NotInheritable Class BarChartFrm
                     ' At least one group must remain, because adding one clones the previous
                     ' group. NumSLab is synced to NumRefs first so SLab is trimmed with the same
                     ' count as Ref. Value is given numGroups, the count read before any removal.
-                    If numGroups > 1 And removeIndex >= 0 Then
+                    If numGroups > 1 And removeIndex >= 1 Then
                         Chart.Legend.NumSLab = Chart.ExtraSymbols.NumRefs
                         PlotFormFactory.RemoveArrayItem(Chart.ExtraSymbols.NumGroups, removeIndex, Chart.ExtraSymbols.Group)
                         PlotFormFactory.RemoveArrayItem(Chart.ExtraSymbols.NumRefs, removeIndex, Chart.ExtraSymbols.Ref)

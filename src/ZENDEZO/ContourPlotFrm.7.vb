@@ -485,7 +485,7 @@ Partial Class ContourPlotFrm
             Case ButtonF.Name
                 ' Lists map row k to array index k + 1.
                 jin = CheckedList04().SelectedIndex + 1
-                If ContourPlot.NumLines > 1 And jin >= 0 Then
+                If ContourPlot.NumLines > 1 And jin >= 1 Then
                     ' The same index is removed from Line and from VLab so each line keeps its
                     ' legend entry. The guard skips the delete when NumLines is 1 or less.
                     Call PlotFormFactory.RemoveArrayItem(ContourPlot.NumLines, jin, ContourPlot.Line)
@@ -516,7 +516,7 @@ Partial Class ContourPlotFrm
                 kin = CheckedList06().SelectedIndex + 1
                 ' Deletion needs more than one comment. Afterwards the list is refreshed at kin -
                 ' 1, the row the removed comment occupied.
-                If ContourPlot.Labs.NumComments > 1 And kin >= 0 Then
+                If ContourPlot.Labs.NumComments > 1 And kin >= 1 Then
                     Call PlotFormFactory.RemoveArrayItem(ContourPlot.Labs.NumComments, kin, ContourPlot.Labs.Comments)
                     Call PopulateCommentList(kin - 1)
                 End If
@@ -551,7 +551,7 @@ Partial Class ContourPlotFrm
                 ' Example: 3 groups with row 2 selected gives jstart 3, which is restored as 2.
                 ' The clamp applies to jinstart only; jstart is what gets removed.
                 If jinstart > (NumberOfGroups - 1) Then jinstart = NumberOfGroups - 1
-                If NumberOfGroups > 1 And jstart >= 0 Then
+                If NumberOfGroups > 1 And jstart >= 1 Then
                     ' NumSLab is resynced to NumRefs before the removals, so SLab is trimmed with
                     ' a count that matches Ref.
                     ContourPlot.Legend.NumSLab = ContourPlot.ExtraSymbols.NumRefs

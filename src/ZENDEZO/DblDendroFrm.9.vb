@@ -647,7 +647,7 @@ Partial Public NotInheritable Class DblDendroFrm
                     ' At least one line is always left, because the add branch clones
                     ' Line(NumLines - 1) as its template. Line and VLab are cut at the same index
                     ' so each legend entry stays paired with its line.
-                    If _dendroStructure.NumLines > 1 And DelG >= 0 Then
+                    If _dendroStructure.NumLines > 1 And DelG >= 1 Then
                         PlotFormFactory.RemoveArrayItem(_dendroStructure.NumLines, DelG, _dendroStructure.Line)
                         PlotFormFactory.RemoveArrayItem(_dendroStructure.Legend.NumVLab, DelG, _dendroStructure.Legend.ValueLabels2)
                         FillLineList(_dendroStructure.NumLines - 1)
@@ -676,7 +676,7 @@ Partial Public NotInheritable Class DblDendroFrm
                     Dim X1 As Integer = GetCheckedListBox25().SelectedIndex + 1
                     ' At least one comment always remains, because the add branch clones
                     ' Comments(NumComments - 1).
-                    If _dendroStructure.Labs.NumComments > 1 And X1 >= 0 Then
+                    If _dendroStructure.Labs.NumComments > 1 And X1 >= 1 Then
                         PlotFormFactory.RemoveArrayItem(_dendroStructure.Labs.NumComments, X1, _dendroStructure.Labs.Comments)
                         ' X1 - 1 is the row of the removed comment, so the selection stays at the
                         ' same row.
@@ -714,7 +714,7 @@ Partial Public NotInheritable Class DblDendroFrm
                     If G2 > (G - 1) Then G2 = (G - 1)
                     ' At least one symbol group always remains, because the add branch clones
                     ' Group(NumGroups - 1).
-                    If G > 1 And G1 >= 0 Then
+                    If G > 1 And G1 >= 1 Then
                         ' NumSLab is set to NumRefs before the removals, so Group, Ref, Value and
                         ' SLab are all cut at the same index G1 and the symbol labels stay aligned
                         ' with the references.

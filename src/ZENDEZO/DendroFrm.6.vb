@@ -328,7 +328,7 @@ Namespace ZENDEZO
                         i = CheckedListFourth.SelectedIndex + 1
                         ' At least one line is always kept, because adding a line clones the last
                         ' one. The same index is removed from Line and VLab so they stay aligned.
-                        If _dendro.NumLines > 1 And i >= 0 Then
+                        If _dendro.NumLines > 1 And i >= 1 Then
                             PlotFormFactory.RemoveArrayItem(_dendro.NumLines, i, _dendro.Line)
                             PlotFormFactory.RemoveArrayItem(_dendro.Legend.NumVLab, i, _dendro.Legend.ValueLabels2)
 
@@ -361,7 +361,7 @@ Namespace ZENDEZO
 
                         ' At least one comment is always kept, because adding a comment clones the
                         ' last one.
-                        If _dendro.Labs.NumComments > 1 And i >= 0 Then
+                        If _dendro.Labs.NumComments > 1 And i >= 1 Then
                             PlotFormFactory.RemoveArrayItem(_dendro.Labs.NumComments, i, _dendro.Labs.Comments)
                             PopulateCommentList(i - 1)
                         End If
@@ -397,7 +397,7 @@ Namespace ZENDEZO
                         i = _dendro.ExtraSymbols.NumGroups
                         j = Ax
                         If j > i - 1 Then j = i - 1
-                        If i > 1 And Ax >= 0 Then
+                        If i > 1 And Ax >= 1 Then
                             ' NumSLab is set to NumRefs first, so the SLab removal below works
                             ' from the same count as Ref.
                             _dendro.Legend.NumSLab = _dendro.ExtraSymbols.NumRefs

@@ -566,7 +566,7 @@ Partial Class ForestPlotFrm
                     r = GetCheckedListBox20().SelectedIndex + 1
                     ' At least one line is always kept, since adding a line clones the last one. r
                     ' is the 1-based index of the selected row.
-                    If PlotStructure.NumLines > 1 And r >= 0 Then
+                    If PlotStructure.NumLines > 1 And r >= 1 Then
                         PlotFormFactory.RemoveArrayItem(PlotStructure.NumLines, r, PlotStructure.Line)
                         ' The legend label is removed at the same index as the line, so line i and
                         ' VLab(i) stay paired.
@@ -597,7 +597,7 @@ Partial Class ForestPlotFrm
                     r = GetCheckedListBox22().SelectedIndex + 1
                     ' The last remaining comment cannot be removed, because adding a comment
                     ' clones from it.
-                    If PlotStructure.Labs.NumComments > 1 And r >= 0 Then
+                    If PlotStructure.Labs.NumComments > 1 And r >= 1 Then
                         PlotFormFactory.RemoveArrayItem(PlotStructure.Labs.NumComments, r, PlotStructure.Labs.Comments)
                         ' r - 1 is the list row where the removed comment was shown.
                         FillCommentList(r - 1)
@@ -638,7 +638,7 @@ Partial Class ForestPlotFrm
                     m = r
                     If m > (x - 1) Then m = x - 1
 
-                    If x > 1 And r >= 0 Then
+                    If x > 1 And r >= 1 Then
                         ' NumSLab is set to NumRefs before removal, so SLab shrinks at the same
                         ' index as Ref and the two stay paired.
                         PlotStructure.Legend.NumSLab = PlotStructure.ExtraSymbols.NumRefs

@@ -342,7 +342,7 @@ Partial Public Class HistogramFrm
 				
 			Case ButtonNC3.Name
 				l = GetCheckedListBox12.SelectedIndex + 1
-				If _histogram.NumLines > 1 And l >= 0 Then
+				If _histogram.NumLines > 1 And l >= 1 Then
 					' The same index is removed from both Line and the legend VLab array so the
 					' two stay aligned. The NumLines > 1 test keeps at least one line.
 					Reporting.PlotFormFactory.RemoveArrayItem(_histogram.NumLines, l, _histogram.Line)
@@ -376,7 +376,7 @@ Partial Public Class HistogramFrm
 			Case ButtonNC5.Name
 				WhichR = GetCheckedListBox2.SelectedIndex + 1
 				' At least one comment is always kept.
-				If _histogram.Labs.NumComments > 1 And WhichR >= 0 Then
+				If _histogram.Labs.NumComments > 1 And WhichR >= 1 Then
 					Reporting.PlotFormFactory.RemoveArrayItem(_histogram.Labs.NumComments, WhichR, _histogram.Labs.Comments)
 					PopulateCommentList(WhichR - 1)
 				End If

@@ -347,7 +347,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
 					removeLine = CheckedListBox3.SelectedIndex + 1
 					' At least one line is always kept. The same index is removed from Line and
 					' from VLab so each line stays paired with its legend label.
-					If MosaicPlot.NumLines > 1 And removeLine >= 0 Then
+					If MosaicPlot.NumLines > 1 And removeLine >= 1 Then
 						PlotFormFactory.RemoveArrayItem(MosaicPlot.NumLines, removeLine, MosaicPlot.Line)
 						PlotFormFactory.RemoveArrayItem(MosaicPlot.Legend.NumVLab, removeLine, MosaicPlot.Legend.ValueLabels2)
 						LoadLineItems(MosaicPlot.NumLines - 1)
@@ -374,7 +374,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
 				Case Button7.Name
 					removeComment = CheckedListBox5.SelectedIndex + 1
 					' At least one footnote is always kept.
-					If MosaicPlot.Labs.NumComments > 1 And removeComment >= 0 Then
+					If MosaicPlot.Labs.NumComments > 1 And removeComment >= 1 Then
 						PlotFormFactory.RemoveArrayItem(MosaicPlot.Labs.NumComments, removeComment, MosaicPlot.Labs.Comments)
 						LoadCommentItems(removeComment - 1)
 					End If
@@ -409,7 +409,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
 					' The selection after removal is clamped to the last remaining entry. Example:
 					' with 3 groups, removing 3 moves the selection to 2.
 					If nextSymbol > (groupCount - 1) Then nextSymbol = groupCount - 1
-					If groupCount > 1 And removeSymbol >= 0 Then
+					If groupCount > 1 And removeSymbol >= 1 Then
 						' NumSLab is synced to NumRefs before removal so SLab shrinks in step with
 						' Ref.
 						MosaicPlot.Legend.NumSLab = MosaicPlot.ExtraSymbols.NumRefs

@@ -275,7 +275,7 @@ Partial Public NotInheritable Class ParetoFrm
                 Dim P As Integer = ParetoCheckedList04.SelectedIndex + 1
                 ' At least one line is kept. The same position is removed from Line and from VLab,
                 ' so line k keeps its legend entry at VLab(k).
-                If _barChart.NumLines > 1 And P >= 0 Then
+                If _barChart.NumLines > 1 And P >= 1 Then
                     PlotFormFactory.RemoveArrayItem(_barChart.NumLines, P, _barChart.Line)
                     PlotFormFactory.RemoveArrayItem(_barChart.Legend.NumVLab, P, _barChart.Legend.ValueLabels2)
                     FillLineList(_barChart.NumLines - 1)
@@ -304,7 +304,7 @@ Partial Public NotInheritable Class ParetoFrm
                 Dim PT As Integer = ParetoCheckedList06.SelectedIndex + 1
                 ' At least one comment is kept. PT - 1 is the list position of the removed
                 ' comment, which the next comment now fills.
-                If _barChart.Labs.NumComments > 1 And PT >= 0 Then
+                If _barChart.Labs.NumComments > 1 And PT >= 1 Then
                     PlotFormFactory.RemoveArrayItem(_barChart.Labs.NumComments, PT, _barChart.Labs.Comments)
                     FillCommentList(PT - 1)
                 End If
@@ -336,7 +336,7 @@ Partial Public NotInheritable Class ParetoFrm
                 ' For example, with G = 3 and P = 3, GG is 2.
                 Dim GG As Integer = P
                 If GG > G - 1 Then GG = G - 1
-                If G > 1 And P >= 0 Then
+                If G > 1 And P >= 1 Then
                     ' NumSLab is synced to NumRefs before removal so both arrays lose the same
                     ' position from the same count.
                     _barChart.Legend.NumSLab = _barChart.ExtraSymbols.NumRefs

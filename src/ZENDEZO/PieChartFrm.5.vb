@@ -380,7 +380,7 @@ Namespace ZENDEZO
                         Dim LineIndex As Integer = GetCheckedListBox16().SelectedIndex + 1
                         ' At least one line always remains. The line and its legend label are
                         ' removed at the same index so the labels stay aligned with the lines.
-                        If _pieChart.NumLines > 1 And LineIndex >= 0 Then
+                        If _pieChart.NumLines > 1 And LineIndex >= 1 Then
                             PlotFormFactory.RemoveArrayItem(_pieChart.NumLines, LineIndex, _pieChart.Line)
                             PlotFormFactory.RemoveArrayItem(_pieChart.Legend.NumVLab, LineIndex, _pieChart.Legend.ValueLabels2)
                             FillLineItems(_pieChart.NumLines - 1)
@@ -406,7 +406,7 @@ Namespace ZENDEZO
                     Case Button09.Name
                         Dim CommentIndex As Integer = GetCheckedListBox20().SelectedIndex + 1
                         ' At least one comment always remains.
-                        If _pieChart.Labs.NumComments > 1 And CommentIndex >= 0 Then
+                        If _pieChart.Labs.NumComments > 1 And CommentIndex >= 1 Then
                             PlotFormFactory.RemoveArrayItem(_pieChart.Labs.NumComments, CommentIndex, _pieChart.Labs.Comments)
                             FillCommentItems(CommentIndex - 1)
                         End If
@@ -440,7 +440,7 @@ Namespace ZENDEZO
                         ' Example: with 4 groups and row index 4 selected, row 3 is selected next.
                         If NewIndex > NumGroups - 1 Then NewIndex = NumGroups - 1
                         ' At least one symbol group always remains.
-                        If NumGroups > 1 And SymbolIndex >= 0 Then
+                        If NumGroups > 1 And SymbolIndex >= 1 Then
                             ' SLab's count is aligned with Ref before either is shortened, so both
                             ' lose the same index.
                             _pieChart.Legend.NumSLab = _pieChart.ExtraSymbols.NumRefs

@@ -374,7 +374,7 @@ Partial Public NotInheritable Class ProbPlotFrm
                     ' The delete is skipped while only one line exists, so at least one line
                     ' always remains. Only Line and VLab are touched here.
                     Dim Ctr As Integer = LstLines.SelectedIndex + 1
-                    If _probPlot.NumLines > 1 And Ctr >= 0 Then 'Do we have more than one
+                    If _probPlot.NumLines > 1 And Ctr >= 1 Then 'Do we have more than one
                         PlotFormFactory.RemoveArrayItem(_probPlot.NumLines, Ctr, _probPlot.Line)
                         PlotFormFactory.RemoveArrayItem(_probPlot.Legend.NumVLab, Ctr, _probPlot.Legend.VLab)
                         PopulateLineList(_probPlot.NumLines - 1)
@@ -402,7 +402,7 @@ Partial Public NotInheritable Class ProbPlotFrm
                 Case BtnDeleteComment.Name 'Delete Cmt
                     Dim Ctr As Integer = LstComments.SelectedIndex + 1
                     ' At least one comment always remains.
-                    If _probPlot.Labs.NumComments > 1 And Ctr >= 0 Then 'Do we have more than one
+                    If _probPlot.Labs.NumComments > 1 And Ctr >= 1 Then 'Do we have more than one
                         PlotFormFactory.RemoveArrayItem(_probPlot.Labs.NumComments, Ctr, _probPlot.Labs.Comments)
                         PopulateCommentList(Ctr - 1)
                     End If
@@ -437,7 +437,7 @@ Partial Public NotInheritable Class ProbPlotFrm
                     ' Clamped so the entry shown after the delete stays within the shrunken list.
                     ' For example, with 5 groups, deleting row 5 shows 4.
                     If Element > NumGroups - 1 Then Element = NumGroups - 1
-                    If NumGroups > 1 And Ctr >= 0 Then
+                    If NumGroups > 1 And Ctr >= 1 Then
                         ' Set before the CopyOver calls so SLab is trimmed with the same count as
                         ' Ref.
                         _probPlot.Legend.NumSLab = _probPlot.ExtraSymbols.NumRefs

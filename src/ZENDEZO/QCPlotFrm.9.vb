@@ -349,7 +349,7 @@ Partial Public NotInheritable Class QCPlotFrm
                     Q1 = CheckedListThree.SelectedIndex + 1
                     ' Requiring more than one line means a removal always leaves at least one.
                     ' When nothing is selected, SelectedIndex is -1 and Q1 is 0.
-                    If (Plot.NumLines > 1 And Q1 >= 0) Then
+                    If (Plot.NumLines > 1 And Q1 >= 1) Then
                         ' The same index Q1 is removed from Line and from VLab, which keeps each
                         ' line next to its legend label.
                         PlotFormFactory.RemoveArrayItem(Plot.NumLines, Q1, Plot.Line)
@@ -377,7 +377,7 @@ Partial Public NotInheritable Class QCPlotFrm
                     Q1 = CheckedListFive.SelectedIndex + 1
                     ' At least one comment always remains. After removal, the list is refilled at
                     ' position Q1 - 1.
-                    If (Plot.Labs.NumComments > 1 And Q1 >= 0) Then
+                    If (Plot.Labs.NumComments > 1 And Q1 >= 1) Then
                         PlotFormFactory.RemoveArrayItem(Plot.Labs.NumComments, Q1, Plot.Labs.Comments)
                         FillCommentsList(Q1 - 1)
                     End If
@@ -414,7 +414,7 @@ Partial Public NotInheritable Class QCPlotFrm
                     If C > R - 1 Then
                         C = R - 1
                     End If
-                    If (R > 1 And Q1 >= 0) Then
+                    If (R > 1 And Q1 >= 1) Then
                         ' NumSLab is set to NumRefs before removing, so Ref and SLab drop the same
                         ' entry from arrays of the same length.
                         Plot.Legend.NumSLab = Plot.ExtraSymbols.NumRefs

@@ -196,7 +196,7 @@ Namespace ZENDEZO
           Dim lineToDelete As Integer = GetCheckedList2().SelectedIndex + 1
           ' Deletion is refused while NumLines is 1 or less, so one line always remains. The same
           ' index is removed from Line and VLab so the two arrays stay aligned.
-          If _rosePlot.NumLines > 1 And lineToDelete >= 0 Then
+          If _rosePlot.NumLines > 1 And lineToDelete >= 1 Then
             PlotFormFactory.RemoveArrayItem(_rosePlot.NumLines, lineToDelete, _rosePlot.Line)
             PlotFormFactory.RemoveArrayItem(_rosePlot.Legend.NumVLab, lineToDelete, _rosePlot.Legend.ValueLabels2)
             PopulateLineList(_rosePlot.NumLines - 1)
@@ -224,7 +224,7 @@ Namespace ZENDEZO
         Case Button7.Name
           Dim commentToDelete As Integer = GetCheckedList4().SelectedIndex + 1
           ' As with lines, the last remaining comment cannot be deleted.
-          If _rosePlot.Labs.NumComments > 1 And commentToDelete >= 0 Then
+          If _rosePlot.Labs.NumComments > 1 And commentToDelete >= 1 Then
             PlotFormFactory.RemoveArrayItem(_rosePlot.Labs.NumComments, commentToDelete, _rosePlot.Labs.Comments)
             FillCommentList(commentToDelete - 1)
           End If
@@ -260,7 +260,7 @@ Namespace ZENDEZO
           Dim newSelection As Integer = groupToDelete
           If newSelection > extraCount - 1 Then newSelection = extraCount - 1
           ' At least one extra symbol group is kept.
-          If extraCount > 1 And groupToDelete >= 0 Then
+          If extraCount > 1 And groupToDelete >= 1 Then
             ' NumSLab is set to NumRefs before removal, so SLab and Ref shrink from the same count
             ' and the same index leaves all four arrays.
             _rosePlot.Legend.NumSLab = _rosePlot.ExtraSymbols.NumRefs

@@ -303,7 +303,7 @@ Partial Public Class SurfacePlot3DFrm
             ' List position n refers to Line(n + 1) and VLab(n + 1).
             lineSel = CheckedListBox46.SelectedIndex + 1
             ' Removal is refused while NumLines is 1 or less.
-            If SurfacePlot.NumLines > 1 And lineSel >= 0 Then
+            If SurfacePlot.NumLines > 1 And lineSel >= 1 Then
                PlotFormFactory.RemoveArrayItem(SurfacePlot.NumLines, lineSel, SurfacePlot.Line)
                ' The same index is removed from VLab, so each legend entry stays at the index of
                ' its line.
@@ -331,7 +331,7 @@ Partial Public Class SurfacePlot3DFrm
          Case Button043.Name
             commentSel = CheckedListBox48.SelectedIndex + 1
             ' Removal is refused while NumComments is 1 or less.
-            If SurfacePlot.Labs.NumComments > 1 And commentSel >= 0 Then
+            If SurfacePlot.Labs.NumComments > 1 And commentSel >= 1 Then
                PlotFormFactory.RemoveArrayItem(SurfacePlot.Labs.NumComments, commentSel, SurfacePlot.Labs.Comments)
                ' Keeps the same list position selected, which now shows the comment after the
                ' removed one.
@@ -367,7 +367,7 @@ Partial Public Class SurfacePlot3DFrm
             ' groups and removeSel 3, nextSel becomes 2.
             numGroups = SurfacePlot.ExtraSymbols.NumGroups : nextSel = removeSel
             If nextSel > numGroups - 1 Then nextSel = numGroups - 1
-            If numGroups > 1 And removeSel >= 0 Then
+            If numGroups > 1 And removeSel >= 1 Then
                ' NumSLab is set to NumRefs first, so the SLab removal below uses the same count as
                ' the Ref removal.
                SurfacePlot.Legend.NumSLab = SurfacePlot.ExtraSymbols.NumRefs
