@@ -54,6 +54,10 @@ Public Class PlotSettingsTests
             click.Invoke(frm, {frm.ButtonSlot9, EventArgs.Empty})
             Assert.Equal(New String() {RenlevoControls.c_NL & "1", RenlevoControls.c_NL & "2"}, Listed(lines))
             Assert.Equal(New Boolean() {True, True}, {lines.GetItemChecked(0), lines.GetItemChecked(1)})
+            ' With no row selected, "remove line" takes nothing out.
+            lines.SelectedIndex = -1
+            click.Invoke(frm, {frm.ButtonSlot9, EventArgs.Empty})
+            Assert.Equal(2, frm.PlotStructure.NumLines)
 
             ' One click on "add symbol group": groups 1 and 2, listed with the group prefix (c_NS),
             ' the new one checked.
