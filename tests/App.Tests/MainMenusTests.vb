@@ -27,6 +27,29 @@ Public Class MainMenusTests
     End Sub
 
     ''' <summary>
+    ''' The procedure window's example dialog (ExampleLoadFrm with the procedure's number) lists the
+    ''' files of that procedure's folder and, on OK, hands back the full name of the one picked.
+    ''' </summary>
+    <Fact>
+    Public Sub ProcedureExampleDialogReturnsThePickedFile()
+        Dim saved As String = GlobalSettings.ImportFileName
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+        IO.Directory.CreateDirectory(IO.Path.Combine(folder, "7"))
+        IO.File.WriteAllText(IO.Path.Combine(folder, "7", "7 example.txt"), "")
+        GlobalSettings.ImportFileName = folder
+        Dim dialog As New ZENDEZO.ExampleLoadFrm(7)
+        Try
+            dialog.Show()
+            dialog.OkButton.PerformClick()
+            Assert.True(IO.File.Exists(dialog.SelectedSettingsName))
+        Finally
+            dialog.Dispose()
+            GlobalSettings.ImportFileName = saved
+            IO.Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The procedure window's View > Help center (the item whose check SetSplitPanelState keeps)
     ''' opens the help center beside the panel and ticks itself; a second click folds it away.
     ''' </summary>
