@@ -166,11 +166,13 @@ Public Class GroupSequentialTests
     ''' <summary>
     ''' A design whose first look holds data (ProcedureRun.FirstLookDesignPanel), the level names
     ''' (327, 328) empty, the margin 0.1 (336) of the designs of proportions and counts. Runs procId's entry
-    ''' as PanelFrm dispatches it, and gives the report text; the full report (315 = 0) when asked.
+    ''' as PanelFrm dispatches it, and gives the report text; the full report (315 = 0) when asked, and
+    ''' n2 in group 2 (117) when given.
     ''' </summary>
-    Private Shared Function RunFirstLook(ByVal procId As Integer, ByVal values() As Double, ByVal groups() As Double, ByVal planned1 As String, ByVal planned2 As String, ByVal n As String, Optional ByVal fullReport As Boolean = False) As String
+    Private Shared Function RunFirstLook(ByVal procId As Integer, ByVal values() As Double, ByVal groups() As Double, ByVal planned1 As String, ByVal planned2 As String, ByVal n As String, Optional ByVal fullReport As Boolean = False, Optional ByVal n2 As String = Nothing) As String
         Dim panel As ZENDEZO.PanelFrm = ProcedureRun.FirstLookDesignPanel(values, groups, planned1, planned2, n)
         If fullReport Then panel.PanelObjects(315).V(0) = 0
+        If n2 IsNot Nothing Then panel.PanelObjects(117).V(0) = n2
         panel.PanelObjects(327).V(0) = ""
         panel.PanelObjects(328).V(0) = ""
         panel.PanelObjects(336).V(0) = "0.1"
@@ -248,6 +250,19 @@ Public Class GroupSequentialTests
         ' 1.959964 x SE 0.7071068 = -0.3859 and 2.3859, at the 95 % of slot 142.
         Dim report As String = RunFirstLook(500, {1, 3, 2, 4, 0, 2, 1, 3}, {1, 1, 1, 1, 2, 2, 2, 2}, "1", "0", "50", True)
         Assert.Contains("11-0.3859038243499682.38590382434997095%]", report)
+    End Sub
+
+    ''' <summary>
+    ''' The full report of 500 (GSTwoMeans) at the same first look, 100 planned in group 1 and 50 in
+    ''' group 2: the information table projects the last look's sizes in the planned 2 : 1 split.
+    ''' </summary>
+    <Fact>
+    Public Sub TwoMeansFirstLookProjectsTheLastLookInThePlannedSplit()
+        ' Maximum information 1 / (1/100 + 1/50) = 33.33 stays for the last look, so n2 = 33.33 x
+        ' (1^2 / 2 + 1^2) = 50 and n1 = 2 x 50 = 100. Rows: look, planned and actual fraction,
+        ' planned and actual information, n1, n2, sigmas; look 1 holds the 4 and 4 observed.
+        Dim report As String = RunFirstLook(500, {1, 3, 2, 4, 0, 2, 1, 3}, {1, 1, 1, 1, 2, 2, 2, 2}, "1", "0", "100", True, "50")
+        Assert.Contains("10.50.0616.666666666666724411], 21133.333333333333333.33333333333331005011]", report)
     End Sub
 
     ''' <summary>
