@@ -14,9 +14,11 @@ Public Class SurvivalDesignTests
     ''' the upper alternative (64 = 1), spending function 1 (85), alpha and beta (70, 71), hazards
     ''' 0.1 (69, 74), margin 0.05 (372), N 100 a group (116, 117), accrual 12 (342) with 50 % at
     ''' mid-accrual (344), study time 24 (349), equal spacing (6 = 0), the brief report (315 = 1).
-    ''' Runs procId's entry as PanelFrm dispatches it and gives the report text.
+    ''' Runs procId's entry as PanelFrm dispatches it and gives the report text. With dataLooks 2
+    ''' both looks hold data: look 2 at month 24, and a ninth subject in group 2 enters at 13 and
+    ''' has its event at 16.
     ''' </summary>
-    Private Shared Function RunSurvivalDesign(ByVal procId As Integer) As String
+    Private Shared Function RunSurvivalDesign(ByVal procId As Integer, Optional ByVal dataLooks As Integer = 1) As String
         Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
         Dim subjects(,) As Double = {{1, 1, 0, 4}, {1, 0, 1, 20}, {1, 1, 2, 8}, {1, 0, 3, 20},
                                      {2, 1, 0, 6}, {2, 0, 1, 20}, {2, 1, 2, 10}, {2, 0, 3, 20}}
@@ -26,6 +28,13 @@ Public Class SurvivalDesignTests
                 grid.Sheet.SetValue(row, col + 1, subjects(row, col))
             Next
         Next
+        If dataLooks = 2 Then
+            Dim ninth() As Double = {2, 1, 13, 16}
+            grid.Sheet.SetValue(1, 0, 24.0)
+            For col As Integer = 0 To 3
+                grid.Sheet.SetValue(8, col + 1, ninth(col))
+            Next
+        End If
         ProcedureRun.OpenReportWindows()
 
         Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(380)
@@ -38,7 +47,7 @@ Public Class SurvivalDesignTests
         panel.PanelObjects(334).V(0) = "4"
         panel.PanelObjects(335).V(0) = "5"
         panel.PanelObjects(54).V(0) = 2
-        panel.PanelObjects(337).V(0) = 1
+        panel.PanelObjects(337).V(0) = dataLooks
         panel.PanelObjects(64).V(0) = 1
         panel.PanelObjects(85).V(0) = 1
         panel.PanelObjects(70).V(0) = "0.025"
@@ -135,6 +144,27 @@ Public Class SurvivalDesignTests
         Dim report As String = RunSurvivalDesign(procId)
         Assert.Contains("1840.06250-0.03750.03125]", report)
         Assert.Contains(probability, report)
+    End Sub
+
+    ''' <summary>
+    ''' With data at both planned looks, each survival design builds its final look afresh from the
+    ''' looks before it and reports look 2 beside look 1.
+    ''' </summary>
+    <Theory>
+    <InlineData(503, "245230.04347826086956520.0566037735849057-0.0131255127153404")>
+    <InlineData(510, "245230.04347826086956520.0566037735849057-0.0131255127153404")>
+    <InlineData(516, "245230.04347826086956520.0566037735849057-0.0131255127153404")>
+    <InlineData(534, "2950.05050505050505050-0.0494949494949495")>
+    <InlineData(535, "2950.05050505050505050-0.0494949494949495")>
+    <InlineData(536, "2950.05050505050505050-0.0494949494949495")>
+    Public Sub SurvivalDesignWithEveryLookObservedReportsTheFinalLook(ByVal procId As Integer, ByVal finalLook As String)
+        ' Exposure to month 24: group 1 4 + 19 + 6 + 17 = 46 with 2 events, rate 0.0434783; group
+        ' 2 6 + 19 + 8 + 17 + 3 = 53 with 3 events, rate 0.0566038; difference -0.0131255. Pooled:
+        ' 99 with 5 events, rate 0.0505051, against the null hazard 0.1 a difference of -0.0494949.
+        ' Cells: look, n (or n1, n2), events, rates, (none), difference.
+        Dim report As String = Nothing
+        Assert.False(ProcedureRun.AnswerFirstButton(Sub() report = RunSurvivalDesign(procId, 2)))
+        Assert.Contains(finalLook, report)
     End Sub
 
     ''' <summary>
