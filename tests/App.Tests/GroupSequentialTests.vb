@@ -335,6 +335,19 @@ Public Class GroupSequentialTests
     End Sub
 
     ''' <summary>
+    ''' The full report of 528 (GSTwoPoissons) at the same first look, 100 planned in group 1 and 50
+    ''' in group 2: the look-1 table projects the last look's sizes in the planned 2 : 1 split.
+    ''' </summary>
+    <Fact>
+    Public Sub TwoPoissonsFirstLookProjectsTheLastLookInThePlannedSplit()
+        ' Maximum information 1 / (2/100 + 1/50) = 25, so n1 = 25 x (2 + 1 x 2) = 100 and n2 =
+        ' 100 / 2 = 50. Rows: look, planned and actual fraction, planned and actual information,
+        ' n1, n2, rates; look 1 holds the 4 and 4 observed, information 1 / (2/4 + 1/4) = 1.333.
+        Dim report As String = RunFirstLook(528, {2, 3, 1, 2, 1, 0, 2, 1}, {1, 1, 1, 1, 2, 2, 2, 2}, "2", "1", "100", True, "50")
+        Assert.Contains("10.50.053333333333333312.51.333333333333334421], 21125251005021]", report)
+    End Sub
+
+    ''' <summary>
     ''' The one-Poisson designs (531 GSOnePoisson, 532 GSOnePoissonNI) at a first look holding the
     ''' counts 2, 3, 1, 2, against the null rate 1.
     ''' </summary>
