@@ -631,8 +631,6 @@ Module MatrixRoutines
         width = size + size
         ReDim augmented(size, width)
         Dim swapParity As Integer
-        Dim rowOrder As Integer()
-        ReDim rowOrder(size)
         swapParity = 0
         Dim pivotValue As Double
         Dim row As Integer
@@ -642,7 +640,6 @@ Module MatrixRoutines
         Dim factor As Double
         Dim delta As Double
         For row = 1 To size
-            rowOrder(row) = row
             augmented(row, row + size) = 1.0#
             For col = 1 To size
                 augmented(row, col) = matrix(row, col)
@@ -663,7 +660,6 @@ Module MatrixRoutines
             ' Both rows are already zero left of pivotCol, so swapping from pivotCol on is enough.
             ' Each swap flips swapParity, which sets the determinant's sign at the end.
             If maxRow <> pivot Then
-                SpecialFunctions.SwapIntegers(rowOrder(maxRow), rowOrder(pivot))
                 For k = pivotCol To width
                     SpecialFunctions.SwapDoubles(augmented(maxRow, k), augmented(pivot, k))
                 Next k
@@ -691,27 +687,6 @@ Module MatrixRoutines
                     End If
                 Next k
             End If
-            ' The last pivot has no rows below it to eliminate, so it is only scaled here. Setting
-            ' the loop counter to size makes Next finish the loop after this pass.
-            If pivot = size - 1 Then
-                pivot = size
-                pivotCol = size
-                pivotValue = augmented(pivot, pivotCol)
-                If Math.Abs(pivotValue) > tolerance Then
-                    determinant = determinant * pivotValue
-                    For k = pivotCol To width
-                        augmented(pivot, k) = augmented(pivot, k) / pivotValue
-                    Next k
-                Else
-                    For k = 1 To width
-                        augmented(pivot, k) = 0.0#
-                        If k <= size Then
-                            augmented(k, pivot) = 0.0#
-                            augmented(k, pivot + size) = 0.0#
-                        End If
-                    Next k
-                End If
-            End If
         Next pivot
         If swapParity = 1 Then
             determinant = -determinant
@@ -733,9 +708,8 @@ Module MatrixRoutines
         Next pivot
         ReDim inverse(size, width)
         For row = 1 To size
-            target = row
             For col = 1 To size
-                inverse(target, col) = augmented(row, col + size)
+                inverse(row, col) = augmented(row, col + size)
             Next col
         Next row
         MatrixPrintHelpers.MultiplyMatricesSum(0, size, size, size, matrix, inverse, product)

@@ -128,16 +128,8 @@ Partial Module ProcDataHelpers
                         nMissing = nMissing + 1
                     End If
                 Next
-                If (IsNumeric(varValue(mapFromIDToAr(2).VarNo))) Then
-                    numerator = varValue(mapFromIDToAr(2).VarNo)
-                Else
-                    numerator = 0.0
-                End If
-                If (IsNumeric(varValue(mapFromIDToAr(3).VarNo))) Then
-                    saleValue = varValue(mapFromIDToAr(3).VarNo)
-                Else
-                    saleValue = 0.0
-                End If
+                numerator = SpecialFunctions.ToDoubleOrDefault(varValue(mapFromIDToAr(2).VarNo))
+                saleValue = SpecialFunctions.ToDoubleOrDefault(varValue(mapFromIDToAr(3).VarNo))
             Case Enums._RatioType.SumAppSumSale
                 If (hasGroupVar) Then
                     mapFromIDToAr(1).Row = row
@@ -193,11 +185,7 @@ Partial Module ProcDataHelpers
                         nMissing = nMissing + 1
                     End If
                 Next
-                If (IsNumeric(varValue(mapFromIDToAr(2).VarNo))) Then
-                    numerator = varValue(mapFromIDToAr(2).VarNo)
-                Else
-                    numerator = 0.0
-                End If
+                numerator = SpecialFunctions.ToDoubleOrDefault(varValue(mapFromIDToAr(2).VarNo))
                 ' With no sale variable the ratio equals the numerator itself.
                 saleValue = 1.0
         End Select

@@ -10,17 +10,17 @@ Namespace Reporting
         Private Sub ComputeCorrespondence()
 
             For RowIndex = 1 To RowCount
-                For ColumnIndex = 1 To ComponentCount
-                    ' Adds the squared chi-square distance of the row from the centroid, (p -
-                    ' r*c)^2 / (r^2 * c). With p = 0.15, r = 0.2 and c = 0.5, a cell adds 0.0025 /
-                    ' 0.02 = 0.125.
-                    If CorrespondenceMatrix(RowIndex, 0) > 0 Then
-                    RowDistances(RowIndex) += (CorrespondenceMatrix(RowIndex, ColumnIndex) - CorrespondenceMatrix(RowIndex, 0) * CorrespondenceMatrix(0, ColumnIndex)) ^ 2 / (CorrespondenceMatrix(RowIndex, 0) * CorrespondenceMatrix(RowIndex, 0) * CorrespondenceMatrix(0, ColumnIndex))
-                    ' Uses the same term divided by r * c^2 instead, giving each column's
-                    ' distance.
-                    ColumnMasses(ColumnIndex) += (CorrespondenceMatrix(RowIndex, ColumnIndex) - CorrespondenceMatrix(RowIndex, 0) * CorrespondenceMatrix(0, ColumnIndex)) ^ 2 / (CorrespondenceMatrix(RowIndex, 0) * CorrespondenceMatrix(0, ColumnIndex) * CorrespondenceMatrix(0, ColumnIndex))
-                    End If
-                Next
+                If CorrespondenceMatrix(RowIndex, 0) > 0 Then
+                    For ColumnIndex = 1 To ComponentCount
+                        ' Adds the squared chi-square distance of the row from the centroid, (p -
+                        ' r*c)^2 / (r^2 * c). With p = 0.15, r = 0.2 and c = 0.5, a cell adds 0.0025 /
+                        ' 0.02 = 0.125.
+                        RowDistances(RowIndex) += (CorrespondenceMatrix(RowIndex, ColumnIndex) - CorrespondenceMatrix(RowIndex, 0) * CorrespondenceMatrix(0, ColumnIndex)) ^ 2 / (CorrespondenceMatrix(RowIndex, 0) * CorrespondenceMatrix(RowIndex, 0) * CorrespondenceMatrix(0, ColumnIndex))
+                        ' Uses the same term divided by r * c^2 instead, giving each column's
+                        ' distance.
+                        ColumnMasses(ColumnIndex) += (CorrespondenceMatrix(RowIndex, ColumnIndex) - CorrespondenceMatrix(RowIndex, 0) * CorrespondenceMatrix(0, ColumnIndex)) ^ 2 / (CorrespondenceMatrix(RowIndex, 0) * CorrespondenceMatrix(0, ColumnIndex) * CorrespondenceMatrix(0, ColumnIndex))
+                    Next
+                End If
             Next
             ChartHelpers.PollForCancel()
 

@@ -265,13 +265,12 @@ Namespace Reporting
 
         Public Sub ShutdownApplication()
             If GlobalSettings.ShowHeaders Then
-                ' CancelAsync only requests cancellation. DoEvents gives the worker's completion a
-                ' chance to be handled before the busy check.
+                ' CancelAsync only requests cancellation. DoEvents is called until the worker is no
+                ' longer busy, so its completion is handled first.
                 AppHost.Forms.GetGrdForm().GetBackgroundWorker().CancelAsync()
-                System.Windows.Forms.Application.DoEvents()
-                Do While AppHost.Forms.GetGrdForm().GetBackgroundWorker().IsBusy
+                Do
                     System.Windows.Forms.Application.DoEvents()
-                Loop
+                Loop While AppHost.Forms.GetGrdForm().GetBackgroundWorker().IsBusy
                 GlobalSettings.ShowHeaders = False
             End If
 

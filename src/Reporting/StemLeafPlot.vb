@@ -83,8 +83,8 @@ Namespace Reporting
             half = Int((count + 1) / 2.0F + 1.0F) / 2.0F
             cutPos = CInt(Int(half))
 
-            w = (y(CInt(Int(half))) + y(CInt(Int(half + 0.5)))) / 2
             halfRound = CInt(Int(half + 0.5))
+            w = (y(cutPos) + y(halfRound)) / 2
 
             extt = y(count - cutPos + 1)
             If cutPos <> halfRound Then
@@ -669,8 +669,8 @@ Namespace Reporting
             half = Int((count + 1) / 2.0F + 1.0F) / 2.0F
             cutPos = CInt(Int(half))
 
-            w = (y(CInt(Int(half))) + y(CInt(Int(half + 0.5)))) / 2
             halfRound = CInt(Int(half + 0.5))
+            w = (y(cutPos) + y(halfRound)) / 2
 
             extt = y(count - cutPos + 1)
             If cutPos <> halfRound Then

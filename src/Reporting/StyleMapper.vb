@@ -411,11 +411,7 @@ Friend Module StyleMapper
             partCount = SeriesModule.SplitByAnyChar(variableName, "_", parts)
             If partCount < 2 Then Exit Do
             If Not IsNumeric(parts(2)) Then Exit Do
-            Dim variable As String = marker & parts(1)
-            For i As Integer = 2 To partCount
-                variable &= "_" & parts(i)
-            Next
-            variable &= ":"
+            Dim variable As String = marker & variableName & ":"
             Select Case position
                 Case ControlPosition.Primary
                     text = Replace(text, variable, GlobalSettings.UpdateTitles(parts(2)))
