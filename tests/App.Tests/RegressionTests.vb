@@ -25,27 +25,9 @@ Public Class RegressionTests
         ' Stratum 1 (sequence 1's period 1, 10 12 14, mean 12 sd 2; sequence 2's period 2,
         ' 10 14 18, mean 14 sd 4): n 6, mean (12 + 14) / 2 = 13, standard error
         ' Sqrt(4/3 + 16/3) / 2 = 1.2909944.
-        Dim grid As ZENDEZO.GrdFrm = ProcedureRun.StartWithEmptySheet()
-        Dim data(,) As Double = {{10, 12, 1}, {12, 16, 1}, {14, 20, 1}, {12, 10, 2}, {14, 14, 2}, {16, 18, 2}}
-        For row As Integer = 0 To 5
-            For col As Integer = 0 To 2
-                grid.Sheet.SetValue(row, col, data(row, col))
-            Next
-        Next
-        ProcedureRun.OpenReportWindows()
-
-        ' The slots panel 145 (ControlLayoutBuilder2) fills and its entry reads: period 1, period 2
-        ' and sequence columns 1 to 3, the sequence labels, 95% limits, the first table (12) and
-        ' the test table (129), the first entry of each number format list, a zero null
-        ' difference, two-sided.
-        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(200)
-        panel.PanelObjects(1).V(0) = "1"
-        panel.PanelObjects(2).V(0) = "2"
-        panel.PanelObjects(3).V(0) = "3"
-        panel.PanelObjects(4).V(0) = "AB"
-        panel.PanelObjects(5).V(0) = "BA"
-        panel.PanelObjects(8).V(0) = "95"
-        panel.PanelObjects(27).V(0) = "0.05"
+        ' Beside the shared slots: a zero null difference (69), the first table (12) and the test
+        ' table (129).
+        Dim panel As ZENDEZO.PanelFrm = CrossoverPanel()
         panel.PanelObjects(69).V(0) = "0"
         panel.PanelObjects(12).V(0) = 1
         panel.PanelObjects(129).V(0) = 1
@@ -74,17 +56,9 @@ Public Class RegressionTests
         ' 15 - 13 = 2 with standard error 0.81649658 on 4 df give t = 5 / 0.81649658 =
         ' 6.12372436 and -1 / 0.81649658 = -1.22474487, so P(T > 6.12372436) = 0.00180112 and
         ' P(T < -1.22474487) = 0.14393207; the overall probability is the larger, 0.14393207.
-        ProcedureRun.TypeColumns({10, 12, 14, 12, 14, 16}, {12, 16, 20, 10, 14, 18}, {1, 1, 1, 2, 2, 2})
-        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(200)
-        panel.PanelObjects(1).V(0) = "1"
-        panel.PanelObjects(2).V(0) = "2"
-        panel.PanelObjects(3).V(0) = "3"
-        panel.PanelObjects(4).V(0) = "AB"
-        panel.PanelObjects(5).V(0) = "BA"
+        Dim panel As ZENDEZO.PanelFrm = CrossoverPanel()
         panel.PanelObjects(6).V(0) = "3"
         panel.PanelObjects(28).V(0) = "3"
-        panel.PanelObjects(8).V(0) = "95"
-        panel.PanelObjects(27).V(0) = "0.05"
         panel.PanelObjects(37).V(0) = 1
 
         Dim procId As Integer = 417
@@ -97,6 +71,25 @@ Public Class RegressionTests
         Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
         Assert.Contains("0.8164965809277260.001801116304551920.1439320673633360.14393206736", report)
     End Sub
+
+    ''' <summary>
+    ''' The crossover data typed in (period 1, period 2 and sequence in columns 1 to 3, a subject a
+    ''' row), and a panel with the slots that panel 145 (ControlLayoutBuilder2) fills and its entry
+    ''' reads: the three columns, the sequence labels, 95% limits, the first entry of each number
+    ''' format list, two-sided.
+    ''' </summary>
+    Private Shared Function CrossoverPanel() As ZENDEZO.PanelFrm
+        ProcedureRun.TypeColumns({10, 12, 14, 12, 14, 16}, {12, 16, 20, 10, 14, 18}, {1, 1, 1, 2, 2, 2})
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(200)
+        panel.PanelObjects(1).V(0) = "1"
+        panel.PanelObjects(2).V(0) = "2"
+        panel.PanelObjects(3).V(0) = "3"
+        panel.PanelObjects(4).V(0) = "AB"
+        panel.PanelObjects(5).V(0) = "BA"
+        panel.PanelObjects(8).V(0) = "95"
+        panel.PanelObjects(27).V(0) = "0.05"
+        Return panel
+    End Function
 
     <Fact>
     Public Sub TwoSampleTestTakesTheChosenTailAndNeedsDegreesOfFreedom()

@@ -73,24 +73,8 @@ Public Class SampleDescriptionTests
         ' 12 15 21 23 27 31 34 38 45 47: stems split into a low (leaves 0-4) and a high (5-9)
         ' half. Depths count from the nearer end: 12 -> 1, 15 -> 2, 21 23 -> 4, 27 -> 5; from the
         ' top 45 47 -> 2, the empty low 4 -> 2, 38 -> 3, 31 34 -> 5.
-        ProcedureRun.TypeColumns({12, 15, 21, 23, 27, 31, 34, 38, 45, 47})
-        ' The slots panel 319 (PageBuilder2) fills and its entry reads: the variable (1), no
-        ' label variable (9) or title (11, 27), no cut-off (21), the default multiplier (24).
-        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(27)
-        For Each textSlot As Integer In {9, 11, 27}
-            panel.PanelObjects(textSlot).V(0) = ""
-        Next
-        panel.PanelObjects(1).V(0) = "1"
-        panel.PanelObjects(21).V(0) = "0"
-        panel.PanelObjects(24).V(0) = "1.5"
-
-        Dim procId As Integer = 319
-        Dim newProc As New ZENDEZO.StemLeafClass
-        newProc.BuildStemLeaf(procId, panel.PanelObjects, panel)
-        GlobalSettings.IsProbabilityCalculated = False
-
         ' A line a half stem: depth, then stem and leaves.
-        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Dim report As String = RunStemLeaf({12, 15, 21, 23, 27, 31, 34, 38, 45, 47})
         Assert.Contains("4   213", report)
         Assert.Contains("5   314", report)
         Assert.Contains("2   457", report)
@@ -101,7 +85,19 @@ Public Class SampleDescriptionTests
         ' 10 20 30 40 50 60 105: the hinge depth is 2.5, so the hinges are (20 + 30) / 2 = 25 and
         ' (50 + 60) / 2 = 55, and the upper fence 55 + 1.5 * 30 = 100 leaves 105 outside the plot.
         ' Taking 60 alone as the upper hinge would put the fence at 112.5 and plot 105.
-        ProcedureRun.TypeColumns({10, 20, 30, 40, 50, 60, 105})
+        Dim report As String = RunStemLeaf({10, 20, 30, 40, 50, 60, 105})
+        ' 105 is listed apart, so the plot runs in stems of ten up to 60, the second value from
+        ' the top; plotting 105 would need stems of a hundred.
+        Assert.Contains("2   60", report)
+    End Sub
+
+    ''' <summary>
+    ''' Types the values in column 1 and runs the stem-and-leaf entry (319) on the slots panel 319
+    ''' (PageBuilder2) fills and its entry reads: the variable (1), no label variable (9) or title
+    ''' (11, 27), no cut-off (21), the default multiplier (24). Gives the report text.
+    ''' </summary>
+    Private Shared Function RunStemLeaf(ByVal values() As Double) As String
+        ProcedureRun.TypeColumns(values)
         Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(27)
         For Each textSlot As Integer In {9, 11, 27}
             panel.PanelObjects(textSlot).V(0) = ""
@@ -113,12 +109,8 @@ Public Class SampleDescriptionTests
         Dim newProc As New ZENDEZO.StemLeafClass
         newProc.BuildStemLeaf(319, panel.PanelObjects, panel)
         GlobalSettings.IsProbabilityCalculated = False
-
-        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
-        ' 105 is listed apart, so the plot runs in stems of ten up to 60, the second value from
-        ' the top; plotting 105 would need stems of a hundred.
-        Assert.Contains("2   60", report)
-    End Sub
+        Return GlobalSettings.LastOutputForm.TextControl1.Text
+    End Function
 
     <Fact>
     Public Sub RunsTestAboutTheMeanReportsExactAndNormalProbabilities()
