@@ -243,7 +243,7 @@ Partial Public NotInheritable Class GSTwoMeansT
 
 
             ' A zero standard error gives the -1.7E+308 marker instead of a division by zero.
-            If .SDdiff > 0.0# Then
+            If .SDdiff > 0.0# And .Diff <> -1.7E+308 Then
                 .Z = .Diff / .SDdiff
             Else
                 .Z = -1.7E+308

@@ -236,7 +236,7 @@ Partial Public NotInheritable Class GSTwoMeansTNI
             End If
             .SDdiff = .Dif.StdDev
             ' A zero standard error would divide by zero, so Z gets the no-value marker.
-            If .SDdiff > 0.0 Then
+            If .SDdiff > 0.0 And .Diff <> -1.7E+308 Then
                 ' The margin's sign depends on the alternative. With Diff = 0.5, NIM = 1 and SD ≈
                 ' 1.14, case 1 gives Z ≈ −0.44; otherwise Z ≈ 1.32.
                 Select Case _looks(0).AlternativeHypo

@@ -306,9 +306,9 @@ Partial Public NotInheritable Class GSTwoMeansTSM
             .SDdiff = .Dif.StdDev
 
 
-            ' Z is computed only when SDdiff is positive, and -1.7E+308 marks it otherwise. For
-            ' Diff 3, SM 1 and SDdiff 0.5, Z is 4, or 8 when AlternativeHypo is 1.
-            If .SDdiff > 0 Then
+            ' Z is computed only when SDdiff is positive and Diff is observed; -1.7E+308 marks it
+            ' otherwise. For Diff 3, SM 1 and SDdiff 0.5, Z is 4, or 8 when AlternativeHypo is 1.
+            If .SDdiff > 0 And .Diff <> -1.7E+308 Then
                 Select Case _looks(0).AlternativeHypo
                     Case 1
                         .Z = (.Diff + _looks(0).SM) / .SDdiff
