@@ -109,7 +109,7 @@ Partial Public NotInheritable Class GSTwoPoissons
 
                     Case Is = 8, 9
                         ' Pampallona-Tsiatis
-                        If _looks(0).GSDesign = 5 Then _looks(0).AlternativeHypo = 2
+                        If _looks(0).GSDesign = 8 Then _looks(0).AlternativeHypo = 2
                         AutoReportModule.Invoke("", 0, "", 0, StringTable.ReadString(1119430), 0, ReportSheet)
                         If _looks(0).AlternativeHypo = 2 Then
                             AutoReportModule.Invoke("", 0, StringTable.ReadString(585205), 0, StringTable.ReadString(1119467), 0, "", 0, StringTable.ReadString(1119518), 0, "", 0, StringTable.ReadString(193437), 0, ReportSheet)
