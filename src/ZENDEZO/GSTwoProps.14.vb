@@ -68,7 +68,7 @@ Partial Public NotInheritable Class GSTwoProps
 		' passed to AppendOutputAndPlot.
 		SeqPlotInput.EditInteractive = CInt(_panelObjects(PlotNumData).V(0))
 		SeqPlotInput.Overlay = 0
-		SeqPlotInput.Labels.XVar = "Look Number"
+		SeqPlotInput.Labels.XVar = "Overall Sample Size"
 		SeqPlotInput.Labels.YVar = "Z Critical Values"
 		SeqPlotInput.Labels.LabelT = StringTable.ReadString(567922)
 		SeqPlotInput.DataLabelVar = 0
