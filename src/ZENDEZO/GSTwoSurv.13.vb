@@ -219,8 +219,13 @@ Private Sub RunAnalysis()
          .Dif.Var = -1.7E+308
       End If
 
-      .Dif.Mean = .M1.Mean - .M2.Mean
-      .Diff = .M1.Mean - .M2.Mean
+      If .M1.Mean <> -1.7E+308 And .M2.Mean <> -1.7E+308 Then
+         .Dif.Mean = .M1.Mean - .M2.Mean
+         .Diff = .M1.Mean - .M2.Mean
+      Else
+         .Dif.Mean = -1.7E+308
+         .Diff = -1.7E+308
+      End If
       ' Only stage 0 uses the rate-difference z. Later stages pass the stored per-row arrays to
       ' the weighted log-rank routine, so X1/X2 and their Start/End arrays must stay filled in
       ' order up to M1.N and M2.N.
