@@ -48,8 +48,13 @@ Partial Friend NotInheritable Class NegBinomialFitter
 
 				Dim LLimit As Double
 				Dim ULimit As Double
-				LLimit = .Mu - r.ZAlpha * StdError
-				ULimit = .Mu + r.ZAlpha * StdError
+				If .Mu > 0 Then
+					LLimit = .Mu - r.ZAlpha * StdError
+					ULimit = .Mu + r.ZAlpha * StdError
+				Else
+					LLimit = -1.7E+308
+					ULimit = -1.7E+308
+				End If
 				_rowValues(5) = ListSamples.FormatScaledValue(_zeroValue, LLimit, _formatStrings(9))
 				_rowValues(6) = ListSamples.FormatScaledValue(_zeroValue, ULimit, _formatStrings(9))
 				_rowValues(7) = ListSamples.FormatNumberValue(.T, _formatStrings(8))
