@@ -181,7 +181,7 @@ Partial Public NotInheritable Class GrdFrm
                         GrdFrmLoadedFlag = False
                         ' WriteCellValue takes column then row, while GetCellValue takes row then
                         ' column.
-                        ProcDataHelpers.WriteCellValue(GetSheetView2(), ColNum, RowNum, ProcDataHelpers.GetCellValue(PreviewSheet, e.Row + 1, e.Column + 1))
+                        ProcDataHelpers.WriteCellValue(GetSheetView2(), ColNum, RowNum, ProcDataHelpers.GetCellValue(PreviewSheet, RowNum, ColNum))
                         GrdFrmLoadedFlag = True
                     Next RowStep
                 Next ColStep
