@@ -313,11 +313,11 @@ Partial Public NotInheritable Class GrdFrm
 					'Add Variable to list
 					ReDim Preserve LookupData.ColumnOrder(MaxHiddenRowIndex + 1)
 
-					LookupData.ColumnOrder(MaxHiddenRowIndex) = VarIndex                'Save variable number
+					LookupData.ColumnOrder(MaxHiddenRowIndex + 1) = VarIndex                'Save variable number
 
 					LookupData.Active2 = VarIndex
 
-					Array.Sort(LookupData.ColumnOrder, 1, MaxHiddenRowIndex)
+					Array.Sort(LookupData.ColumnOrder, 1, MaxHiddenRowIndex + 1)
 				End If
 			Next
 
