@@ -247,8 +247,8 @@ Partial Public NotInheritable Class GrdFrm
                     undoNodeGroupByCol = New RangeUndoAction(SettingKey.Eight, VarToStart, VarRec)
                     PreviewSpread.UndoManager.PerformUndoAction(undoNodeGroupByCol)
                 End If
-                NewGrpBy.Dispose()
             End If
+            NewGrpBy.Dispose()
         Else
             ' Zero or negative columns open the whole group-by dialog instead.
             GroupByFrm.Show_GroupBy_System_DialogBox(ParentFrm)
