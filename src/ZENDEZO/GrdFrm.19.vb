@@ -130,6 +130,7 @@ Partial Public Class GrdFrm
             ' still run.
             ResetFileInfo()
             ResetWorkbook()
+            _dataLoadingFlag = False
         End Try
         ProcDataHelpers.ResetLayout()
         GrdFrmLoadedFlag = savedLoadedFlag
