@@ -51,6 +51,7 @@ Partial Public Class GrdFrm
 							If G.ArgumentIndex > J Then
 								J = J + 100
 								ReDim Preserve G.Tokens(J)
+								ReDim Preserve G.Arguments(J)
 							End If
 							G.Tokens(G.ArgumentIndex) = S
 						End If
