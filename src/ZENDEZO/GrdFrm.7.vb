@@ -146,9 +146,10 @@ Partial Public NotInheritable Class GrdFrm
         If Trim(GetTextBox().Text) = Nothing Then Exit Sub
         If IsNumeric(GetTextBox().Text) = False Then Exit Sub
         Dim Idx As Integer
+        If Math.Abs(CDbl(GetTextBox().Text)) >= Integer.MaxValue Then Exit Sub
         ' Option Strict Off lets this assignment convert the text implicitly. IsNumeric accepts
-        ' "2.6", which rounds to 3, and text beyond the Integer range raises OverflowException
-        ' here.
+        ' "2.6", which rounds to 3, and text beyond the Integer range is ignored by the line
+        ' above.
         Idx = GetTextBox().Text
         ' Only indexes 1 through MaxProcedureCount reach ProcedureEntries, so 0 and negative
         ' numbers are ignored.
