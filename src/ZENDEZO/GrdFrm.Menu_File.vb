@@ -49,9 +49,13 @@ Partial Public NotInheritable Class GrdFrm
                     logFile.ReadLineInto(lineText)
                     lineText = Trim(lineText)
 
-                    ' Only the arrays are reset for each line. When a line has fewer fields,
-                    ' fullName, fileType, readOnlyFlag, Ignore and Ext keep the values from the
-                    ' previous line.
+                    ' The arrays and the field values are reset for each line, so a line with
+                    ' fewer fields leaves the missing values empty.
+                    fullName = ""
+                    fileType = ""
+                    readOnlyFlag = ""
+                    Ignore = ""
+                    Ext = ""
                     ReDim fields(0)
                     ReDim nameParts(0)
                     ReturnN = SeriesModule.SplitFields(lineText, fields) 'reads in fields separated by ;
@@ -101,9 +105,9 @@ Partial Public NotInheritable Class GrdFrm
                             _recentFileMenuItems(Cnt).Tag = Ignore & "; " & Ext
                             _recentFileMenuItems(Cnt).ToolTipText = fullName
                             Menu_File_Separator.Visible = True
-                            ' The [R/O] marker is added only when the third field reads READONLY,
+                            ' The [R/O] marker is added only when the third field reads True,
                             ' in any letter case.
-                            If readOnlyFlag = "READONLY" Then
+                            If readOnlyFlag = "TRUE" Then
                                 _recentFileMenuItems(Cnt).Text &= " [R/O]"
                             End If
                         End If
@@ -112,7 +116,7 @@ Partial Public NotInheritable Class GrdFrm
                         _favoritesMenuItems(Cnt).Visible = True
                         _favoritesMenuItems(Cnt).Tag = Ignore & "; " & Ext
                         _favoritesMenuItems(Cnt).ToolTipText = fullName
-                        If readOnlyFlag = "READONLY" Then
+                        If readOnlyFlag = "TRUE" Then
                             _favoritesMenuItems(Cnt).Text &= " [R/O]"
                         End If
                     End If
@@ -141,6 +145,7 @@ Partial Public NotInheritable Class GrdFrm
         Dim menuCaption As String
 
         Dim nameParts(0) As String
+        Dim dotCount As Integer
 
         Try
             ' An empty or Nothing FileName leaves the log and the menus unchanged.
@@ -174,10 +179,10 @@ Partial Public NotInheritable Class GrdFrm
                                     Else
                                         ' With fewer than two fields, the type comes from the text
                                         ' after the last dot: CSV for csv in any letter case,
-                                        ' otherwise 80D. ReturnN now holds that dot segment count
-                                        ' for the checks below.
-                                        ReturnN = SeriesModule.SplitByAnyChar(.Caption, ".", Temp)
-                                        If UCase(Trim(Temp(ReturnN))) = "CSV" Then
+                                        ' otherwise 80D. The dot segments are kept apart from the
+                                        ' fields, so ReturnN still holds the field count.
+                                        dotCount = SeriesModule.SplitByAnyChar(.Caption, ".", nameParts)
+                                        If UCase(Trim(nameParts(dotCount))) = "CSV" Then
                                             .Prefix = "CSV"
                                         Else
                                             .Prefix = "80D"
@@ -248,6 +253,7 @@ Partial Public NotInheritable Class GrdFrm
                     logFile.OpenFile(PathHelper.OpenMode.OpenForWrite, LogFileName, False)
                     Cnt = 0
                     For i = 1 To 20
+                        Try
 
                         If i <= 8 Then
                             _recentFileMenuItems(i).Visible = False
@@ -313,6 +319,10 @@ Partial Public NotInheritable Class GrdFrm
                                 End If
                             End If
                         End With
+                        Catch ex As Exception
+                            ' An entry whose menu item cannot be built does not stop the
+                            ' remaining entries from being written.
+                        End Try
 
                     Next i
                     Array.Clear(HoldRecent, 0, HoldRecent.Length)
