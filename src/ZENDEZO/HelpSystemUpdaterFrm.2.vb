@@ -117,7 +117,9 @@ Partial Public NotInheritable Class HelpSystemUpdaterFrm
 
             sConfirmationMessage = StringTable.ReadString(199336) & _lastIndexFile & StringTable.ReadString(199238) & _helpFolder & StringTable.ReadString(199251) & _stringValue07 & StringTable.ReadString(199413)
 
-            Dim Sresult As DialogResult = MessageBox.Show(sConfirmationMessage, StringTable.ReadString(199422), MessageBoxButtons.OK, MessageBoxIcon.Information)
+            If BackUpFilesGo AndAlso PopulateIndexGo Then
+                Dim Sresult As DialogResult = MessageBox.Show(sConfirmationMessage, StringTable.ReadString(199422), MessageBoxButtons.OK, MessageBoxIcon.Information)
+            End If
         End If
     End Sub
 
@@ -149,9 +151,11 @@ Partial Public NotInheritable Class HelpSystemUpdaterFrm
             PathHelper.CreateDirectory(_stringValue18)
         End If
         Dim bDeleteFoldersGo As Boolean = PathHelper.CopyOldDirectory(_helpFolder, _stringValue18, True, False)
-        _messageText = StringTable.ReadString(200428)
-        _messageCaption = StringTable.ReadString(200594)
-        DisplayIndexSuccess()
+        If bDeleteFoldersGo Then
+            _messageText = StringTable.ReadString(200428)
+            _messageCaption = StringTable.ReadString(200594)
+            DisplayIndexSuccess()
+        End If
     End Sub
 
     Private Sub SkipClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles SkipButton.Click
