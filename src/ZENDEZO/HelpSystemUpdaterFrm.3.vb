@@ -95,7 +95,7 @@ Partial Public NotInheritable Class HelpSystemUpdaterFrm
 
                 If NumberingMessage <> "" Then
                     MessageBox.Show(StringTable.ReadString(200790) & NumberingMessage, StringTable.ReadString(200903), MessageBoxButtons.OK, MessageBoxIcon.Error)
-                    Exit Sub
+                    GoTo FinishUpdate
                 End If
 
                 ReDim Preserve Numbered(n)
@@ -112,7 +112,7 @@ Partial Public NotInheritable Class HelpSystemUpdaterFrm
                 Next k
                 If NumberingMessage <> "" Then
                     MessageBox.Show(StringTable.ReadString(200938) & NumberingMessage, StringTable.ReadString(200997), MessageBoxButtons.OK, MessageBoxIcon.Error)
-                    Exit Sub
+                    GoTo FinishUpdate
                 End If
 
                 Dim fname2 As String
@@ -158,7 +158,7 @@ Partial Public NotInheritable Class HelpSystemUpdaterFrm
                                             ' key that resolves to the same file then gets 1 until
                                             ' a different file opens.
                                             If MessageBox.Show(_messageText, _messageCaption, MessageBoxButtons.YesNo, MessageBoxIcon.Error) = DialogResult.No Then
-                                                Exit Sub
+                                                GoTo FinishUpdate
                                             Else
                                                 OK = False
                                             End If
@@ -221,6 +221,7 @@ Partial Public NotInheritable Class HelpSystemUpdaterFrm
             DisplayIndexError()
         End If
 
+FinishUpdate:
         CallByName(ST1, StringTable.ReadString(201662), CallType.Method)
         CallByName(ST1, StringTable.ReadString(201687), CallType.Method)
 
