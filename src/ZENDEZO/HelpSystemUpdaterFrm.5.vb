@@ -67,7 +67,7 @@ Partial Public Class HelpSystemUpdaterFrm
         For i = 1 To NoOfKeyWords
             Found = True
             y = SeriesModule.SplitByAnyChar(TKeyWords(i), StringTable.ReadString(78222), TA1)
-            KW1Str = TA1(2)
+            If y >= 2 Then KW1Str = TA1(2)
             k = SeriesModule.SplitByAnyChar(TA1(1), StringTable.ReadString(78470), TA)
             ProcStr1 = TA(1)
 
@@ -80,7 +80,7 @@ Partial Public Class HelpSystemUpdaterFrm
                         ProcStr2 = TA(1)
                         If ProcStr1 = ProcStr2 Then
                             If (UCase(KW1Str) = UCase(KW2Str)) Then
-                                TKeyWords(j) = TKeyWords(j) & StringTable.ReadString(202307)
+                                KWA(j) = KWA(j) & StringTable.ReadString(202307)
                                 Found = False
                                 ' Only the first matching procedure keyword receives the link.
                                 Exit For
@@ -93,7 +93,7 @@ Partial Public Class HelpSystemUpdaterFrm
             If Found Then
                 Num = Num + 1
                 k = SeriesModule.SplitByAnyChar(TKeyWords(i), StringTable.ReadString(78222), TA)
-                KWA(Num) = TA(1) & StringTable.ReadString(78222) & TA(2) & StringTable.ReadString(202316)
+                If k >= 2 Then KWA(Num) = TA(1) & StringTable.ReadString(78222) & TA(2) & StringTable.ReadString(202316) Else KWA(Num) = TA(1)
             End If
         Next
 
