@@ -181,7 +181,7 @@ Partial Public Class HelpSystemUpdaterFrm
         hlp(3) = hlp(3) & html_num & StringTable.ReadString(37484)
 
         html_num = html_num + 1
-        h(html_num).Title = GlobalSettings.ProcedureEntries(297).Author
+        h(html_num).Title = GlobalSettings.ProcedureEntries(297).Title
         h(html_num).Author = GlobalSettings.ProcedureEntries(297).Author
         h(html_num).Subject = GlobalSettings.ProcedureEntries(297).Subject
 
