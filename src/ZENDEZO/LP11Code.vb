@@ -561,7 +561,7 @@ L2:
                     dLower = 0
                     For k = 1 To iColumn8Ptr
                         dUpper = aVariables(iUpperRow).Coefficients(k)
-                        If dUpper = -1.7E+308 Then dUpper = 0
+                        If dUpper = -1.7E+308 Then dUpper = Double.MaxValue
                         lpVariable = lp.AddVariable(StringTable.ReadString(306732) & k.ToString(), aVariables(iObjectiveRow).Coefficients(k), dLower, dUpper)
                     Next k
                 End If
@@ -577,7 +577,7 @@ L2:
                     dLower = aVariables(iLowerRow).Coefficients(k)
                     If dLower = -1.7E+308 Then dLower = 0
                     dUpper = aVariables(iUpperRow).Coefficients(k)
-                    If dUpper = -1.7E+308 Then dUpper = 0
+                    If dUpper = -1.7E+308 Then dUpper = Double.MaxValue
                     lpVariable = lp.AddVariable(StringTable.ReadString(306732) & k.ToString(), aVariables(iObjectiveRow).Coefficients(k), dLower, dUpper)
                 Next k
             End If
