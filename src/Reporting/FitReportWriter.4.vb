@@ -338,7 +338,7 @@ Partial Friend NotInheritable Class FitReportWriter
             ' Stops at the first unmatched name with errorFlag 1, so later parameters keep the
             ' values cleared by the caller's ReDim.
             If boundIndex = 0 Then
-                fit.FPT.FormError = "Code Error: Paremeter not found: " & group.BName0(j)
+                fit.FPT.FormError = "Code Error: Paremeter not found: " & group.BName(j)
                 errorFlag = 1
                 Return
             Else

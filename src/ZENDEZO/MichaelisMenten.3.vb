@@ -210,7 +210,7 @@ Partial Public NotInheritable Class MichaelisMenten
                 End If
             Next BND
             If BoundIndex = 0 Then
-                CFT.FPT.FormError = StringTable.ReadString(952362) + FGT.BName0(NumParms)
+                CFT.FPT.FormError = StringTable.ReadString(952362) + FGT.BName(NumParms)
                 Err = 1
                 Exit Sub
             End If
