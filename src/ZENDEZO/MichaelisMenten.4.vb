@@ -193,7 +193,7 @@ Partial Public NotInheritable Class MichaelisMenten
                 ' A separate array, so the Km row carries over none of the Vmax values.
                 Dim z1(5) As Object
                 z1(1) = ListSamples.FormatNumberValue(CFG(GrpIndex).Km, gi.FmtB)
-                If (CFG(GrpIndex).VarVmax > 0.0#) Then
+                If (CFG(GrpIndex).VarKm > 0.0#) Then
                     tval1 = System.Math.Sqrt(CFG(GrpIndex).VarKm)
                     z1(2) = ListSamples.FormatNumberValue(tval1, gi.FmtB)
                     If (tval > 0.0#) Then
