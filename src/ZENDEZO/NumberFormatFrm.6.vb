@@ -332,7 +332,10 @@ Partial Public NotInheritable Class NumberFormatFrm
 
 		ProcDataHelpers.ClearSheetRange(Sheet, 0, 0, Sheet.RowCount, Sheet.ColumnCount, True)
 
-		' Pairs beyond the sheet's row count are not written.
+		' The sheet grows first when needed, so every pair gets a row.
+		If ValLab.NumValueLabels > Sheet.RowCount Then
+			Sheet.RowCount = ValLab.NumValueLabels
+		End If
 		For i = 1 To SpecialFunctions.MinimumValue(ValLab.NumValueLabels, Sheet.RowCount)
 			ProcDataHelpers.WriteCellValue(Sheet, i, 1, ValLab.Values(i))
 			ProcDataHelpers.WriteCellValue(Sheet, i, 2, ValLab.Labels(i))
