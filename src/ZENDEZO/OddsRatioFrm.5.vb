@@ -141,7 +141,7 @@ Partial Public NotInheritable Class OddsRatioFrm
                     ' check below rejects.
                     _proportionOne = _proportionTwo / _relativeRisk
 
-                    If (_proportionOne < 0.0 Or _proportionOne > 1.0) Then
+                    If (Double.IsNaN(_proportionOne) Or _proportionOne < 0.0 Or _proportionOne > 1.0) Then
                         _proportionOne = -1.7E+308
                     Else
                         _proportionDifference = _proportionTwo - _proportionOne
@@ -168,7 +168,7 @@ Partial Public NotInheritable Class OddsRatioFrm
                     ' below also rules out an odds ratio of 0.
                     If (_oddsRatio > 0.0) Then _logOddsRatio = Math.Log(_oddsRatio)
 
-                    If ((_proportionTwo <> -1.7E+308) And (_logOddsRatio <> -1.7E+308)) Then
+                    If ((_proportionTwo <> -1.7E+308) And (_proportionTwo < 1.0) And (_logOddsRatio <> -1.7E+308)) Then
                         ' odds(p1) = odds(p2) / OR. For example, p2 = 0.5 and OR = 4 give W =
                         ' 0.25, so p1 = 0.2.
                         W = _proportionTwo / (_oddsRatio * (1.0 - _proportionTwo))
@@ -194,7 +194,7 @@ Partial Public NotInheritable Class OddsRatioFrm
                 If ((_logOddsRatio <> -1.7E+308) And (_logOddsRatio < 250.0)) Then
                     _oddsRatio = Math.Exp(_logOddsRatio)
 
-                    If (_proportionTwo <> -1.7E+308) Then
+                    If (_proportionTwo <> -1.7E+308) AndAlso (_proportionTwo < 1.0) Then
                         W = _proportionTwo / (_oddsRatio * (1.0 - _proportionTwo))
                         If (W <> -1.0) Then
                             _proportionOne = W / (1.0 + W)

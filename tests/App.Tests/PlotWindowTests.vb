@@ -69,6 +69,17 @@ Public Class PlotWindowTests
             Assert.Equal(1.5, Number(frm.SecondTextBox), 10)
             Assert.Equal(0.5, Number(frm.TextBoxNC42), 10)
 
+            ' p2 = 0 with a relative risk of 0 leaves p1 undefined (0 / 0), and p2 = 1 with an odds
+            ' ratio leaves it undefined too (its odds are infinite): p1's box stays blank.
+            frm.FirstTextBox.Text = "0"
+            frm.SecondTextBox.Text = "0"
+            Assert.Equal("", frm.TextBoxNC42.Text)
+            frm.SixthRadioButton.Checked = True
+            frm.FirstTextBox.Text = "1"
+            frm.SecondTextBox.Text = "2"
+            Assert.Equal("", frm.TextBoxNC42.Text)
+            frm.EighthRadioButton.Checked = True
+
             ' On its page, the example button gives p2 = 0.6 and relative risk 1.2, so p1 = 0.5
             ' again and the difference 0.1.
             frm.TabControlNC07.SelectedTab = frm.TabPage09
