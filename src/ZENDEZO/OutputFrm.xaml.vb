@@ -602,8 +602,10 @@ MM12:
                 Dim BM As New Bitmap(Wd, Ht)
                 Dim GrphB As Graphics = Graphics.FromImage(BM)
                 GrphB.DrawImage(MF1, 0, 0, Wd, Ht)
+                GrphB.Dispose()
                 MF1.Dispose()
                 BM.Save(FileNameConverted, System.Drawing.Imaging.ImageFormat.Png)
+                BM.Dispose()
                 AddNewImage.FileName = FileNameConverted
                 AddNewImage.FilterIndex = 4
                 GC.Collect()
@@ -612,7 +614,7 @@ MM12:
 
             ' Rescales the inserted EMF by the metafile's own size against the size the control
             ' reports, on top of the DisplayRatio already applied.
-            AddNewImage.HorizontalScaling *= MF.Width / ChartHelpers.MinutesToPrintUnits(AddNewImage.Size.Width)
+            AddNewImage.HorizontalScaling *= MF.Width / ChartHelpers.MinutesToScreenUnits(AddNewImage.Size.Width)
             AddNewImage.VerticalScaling *= MF.Height / ChartHelpers.MinutesToScreenUnits(AddNewImage.Size.Height)
             MF.Dispose()
         End If
