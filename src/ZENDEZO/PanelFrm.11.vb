@@ -404,7 +404,9 @@ Partial Public NotInheritable Class PanelFrm
                     TabButton1(ActiveTabIndex).TabStop = False
 
                     ' Tab settings
+                    Dim OldFont As Font = TabButton1(ActiveTabIndex).Font
                     TabButton1(ActiveTabIndex).Font = New Font(GetRightCurvedPanel().Font, FontStyle.Regular)
+                    OldFont.Dispose()
 
                     '' Tab Panel Settings
                     TabButtonPanel1(ActiveTabIndex).BackColor = Color.Transparent
@@ -516,7 +518,9 @@ Partial Public NotInheritable Class PanelFrm
         If _layoutChanged Then
             ' Passing a style to the Font constructor replaces the whole style, so Bold is OR-ed
             ' in to keep the tab bold while underlining it.
-            TabButton1(ActiveTabIndex).Font = New Font(TabButton1(ActiveTabIndex).Font, FontStyle.Underline Or FontStyle.Bold)
+            Dim OldFont As Font = TabButton1(ActiveTabIndex).Font
+            TabButton1(ActiveTabIndex).Font = New Font(OldFont, FontStyle.Underline Or FontStyle.Bold)
+            OldFont.Dispose()
         End If
 
     End Sub
@@ -524,7 +528,9 @@ Partial Public NotInheritable Class PanelFrm
     Private Sub BoldActiveTabOnLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         ' This sets the style to Bold alone, which removes any underline added on enter.
-        TabButton1(ActiveTabIndex).Font = New Font(TabButton1(ActiveTabIndex).Font, FontStyle.Bold)
+        Dim OldFont As Font = TabButton1(ActiveTabIndex).Font
+        TabButton1(ActiveTabIndex).Font = New Font(OldFont, FontStyle.Bold)
+        OldFont.Dispose()
 
     End Sub
 
