@@ -57,9 +57,10 @@ Partial Public NotInheritable Class PanelFrm
                     ModelBuilder2.SetupModelFromPanel(PanelObjects, 204, 205, 247, 243, 243, Ku, 244, Ans)
                     Ans = SpecParser.ReplaceAliases(Ans)
                     ' The aliases are replaced before this substitution, so text they produce is
-                    ' also subject to it. This result is only displayed and is never written to
-                    ' PanelObjects(Ku).V(0).
+                    ' also subject to it. This result is both stored in PanelObjects(Ku).V(0) and
+                    ' displayed.
                     Ans = Replace(Ans, StringTable.ReadString(200780), StringTable.ReadString(293499)) ' 200780, 293499
+                    PanelObjects(Ku).V(0) = Ans
                     Textbox1(Ku).Text = Ans
                 Catch ex As Exception
                     Textbox1(Ku).Text = StringTable.ReadString(293402) ' 293402
