@@ -392,7 +392,7 @@ Partial Public Class PanelFrm
                     End If
                 Next row
 				If changed = True Then
-					CopySheetRange(3, HeaderRowCnt - 2, 1, 1, sheet)
+					CopySheetRange(2, HeaderRowCnt - 1, 1, 1, sheet)
 				End If
 
 			Case 166
