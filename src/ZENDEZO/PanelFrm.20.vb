@@ -146,7 +146,7 @@ Private Sub UpdateResultLabels()
 							Label1(138).Text = Prop1Str & StringTable.ReadString(49839) & Events1Str & StringTable.ReadString(244237) & Total1Str & StringTable.ReadString(37224)
 						End If
 					Else
-						Label1(138).Text = StringTable.ReadString(293613)
+						Label1(138).Text = Events1Str & StringTable.ReadString(244237) & Total1Str & StringTable.ReadString(293713)
 						Label1(121).Text = StringTable.ReadString(5922)
 						ProblemCount += 1
 					End If
