@@ -187,7 +187,7 @@ Partial Public NotInheritable Class PanelFrm
                     End If
 
                     ItemDataName = SNumStr
-                    ItemStatColor = PurpleColor
+                    ItemStatColor = GreenColor
                     ' The totals colour goes to whichever header is unused. Because of ElseIf,
                     ' only the row header gets it when both are unused.
                     If TextDetails.RowHeaderContents = Enums._TableContents.NotSet Then
