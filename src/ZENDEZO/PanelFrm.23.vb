@@ -149,7 +149,7 @@ Partial Public NotInheritable Class PanelFrm
       MacroSaveSettingsFile = True
       Exit Function
     End If
-    StyleMapper.AppendLine(RichTextBox_Notes, "Macro Loaded Successfully")
+    StyleMapper.AppendLine(RichTextBox_Notes, "Macro Save Folder Not Found")
     MacroSaveSettingsFile = False
     Exit Function
 
