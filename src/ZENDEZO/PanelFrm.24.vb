@@ -297,6 +297,9 @@ Partial Public Class PanelFrm
 
 		Next iMod
 
+		Font1.Dispose()
+		Gr.Dispose()
+
 		If GlobalSettings.CurrentSheetFormat.PageStarted = 0 Then
 			GlobalSettings.CurrentSheetFormat.Anchored = 0
 		End If
