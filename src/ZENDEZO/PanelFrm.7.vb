@@ -69,7 +69,7 @@ Partial Public NotInheritable Class PanelFrm
                     ' background replaces any color set earlier in the branch.
                     If PanelObjects(VarNbr).Disabled = 1 Then
                         .Enabled = False
-                        .BackColor = Color.FromArgb(&H8000000F)
+                        .BackColor = SystemColors.Control
                     End If
                     ' The control is added first and the handlers are attached afterwards. Setting
                     ' the properties above therefore raises none of these events.
@@ -142,7 +142,7 @@ Partial Public NotInheritable Class PanelFrm
 
                     If PanelObjects(VarNbr).Disabled = 1 Then
                         .Enabled = False
-                        .BackColor = Color.FromArgb(&H8000000F)
+                        .BackColor = SystemColors.Control
                     End If
                     Me.LayoutPanel1(rowNbr).Controls.Add(CheckedListbox1(VarNbr))
 
@@ -273,7 +273,7 @@ Partial Public NotInheritable Class PanelFrm
 
                     If PanelObjects(VarNbr).Disabled = 1 Then
                         .Enabled = False
-                        .BackColor = Color.FromArgb(&H8000000F)
+                        .BackColor = SystemColors.Control
                     End If
                     Me.LayoutPanel1(rowNbr).Controls.Add(Combobox1(VarNbr))
 
@@ -371,7 +371,7 @@ Partial Public NotInheritable Class PanelFrm
                         .Enabled = False
                         ' For a disabled check box, the grey background replaces the Transparent
                         ' one set above.
-                        .BackColor = Color.FromArgb(&H8000000F)
+                        .BackColor = SystemColors.Control
                     End If
                     Me.LayoutPanel1(rowNbr).Controls.Add(Checkbox1(VarNbr))
 
@@ -411,7 +411,7 @@ Partial Public NotInheritable Class PanelFrm
                     .TabIndex = PanelObjects(VarNbr).TabIndex * YIndent
                     If PanelObjects(VarNbr).Disabled = 1 Then
                         .Enabled = False
-                        .BackColor = Color.FromArgb(&H8000000F)
+                        .BackColor = SystemColors.Control
                     End If
                     Me.LayoutPanel1(rowNbr).Controls.Add(Checkbox1(VarNbr))
 
@@ -452,7 +452,7 @@ Partial Public NotInheritable Class PanelFrm
 
                     If PanelObjects(VarNbr).Disabled = 1 Then
                         .Enabled = False
-                        .BackColor = Color.FromArgb(&H8000000F)
+                        .BackColor = SystemColors.Control
                     End If
                     Me.LayoutPanel1(rowNbr).Controls.Add(Textbox1(VarNbr))
 
@@ -491,7 +491,7 @@ Partial Public NotInheritable Class PanelFrm
 
                     If PanelObjects(VarNbr).Disabled = 1 Then
                         .Enabled = False
-                        .BackColor = Color.FromArgb(&H8000000F)
+                        .BackColor = SystemColors.Control
                     End If
                     Me.LayoutPanel1(rowNbr).Controls.Add(DateTime1(VarNbr))
 
@@ -615,7 +615,7 @@ Partial Public NotInheritable Class PanelFrm
 
                     If PanelObjects(VarNbr).Disabled = 1 Then
                         .Enabled = False
-                        .BackColor = Color.FromArgb(&H8000000F)
+                        .BackColor = SystemColors.Control
                     End If
                     Me.LayoutPanel1(rowNbr).Controls.Add(Combobox1(VarNbr))
 
@@ -650,7 +650,7 @@ Partial Public NotInheritable Class PanelFrm
                     .TabIndex = PanelObjects(VarNbr).TabIndex * YIndent
                     If PanelObjects(VarNbr).Disabled = 1 Then
                         .Enabled = False
-                        .BackColor = Color.FromArgb(&H8000000F)
+                        .BackColor = SystemColors.Control
                     End If
                     Me.LayoutPanel1(rowNbr).Controls.Add(Textbox1(VarNbr))
 
@@ -776,7 +776,7 @@ Partial Public NotInheritable Class PanelFrm
                     .Visible = True
                     If PanelObjects(VarNbr).Disabled = 1 Then
                         .Enabled = False
-                        .BackColor = Color.FromArgb(&H8000000F)
+                        .BackColor = SystemColors.Control
                     End If
                     Me.LayoutPanel1(rowNbr).Controls.Add(Textbox1(VarNbr))
 
@@ -801,7 +801,7 @@ Partial Public NotInheritable Class PanelFrm
 
                     If PanelObjects(VarNbr).Disabled = 1 Then
                         .Enabled = False
-                        .BackColor = Color.FromArgb(&H8000000F)
+                        .BackColor = SystemColors.Control
                     End If
                     Me.LayoutPanel1(rowNbr).Controls.Add(Textbox1(VarNbr))
 
@@ -857,7 +857,7 @@ Partial Public NotInheritable Class PanelFrm
                     .TabIndex = PanelObjects(VarNbr).TabIndex * YIndent
                     If PanelObjects(VarNbr).Disabled = 1 Then
                         .Enabled = False
-                        .BackColor = Color.FromArgb(&H8000000F)
+                        .BackColor = SystemColors.Control
                     End If
                     Me.LayoutPanel1(rowNbr).Controls.Add(Checkbox1(VarNbr))
 
@@ -919,7 +919,7 @@ Partial Public NotInheritable Class PanelFrm
                     .TabIndex = PanelObjects(VarNbr).TabIndex * YIndent
                     If PanelObjects(VarNbr).Disabled = 1 Then
                         .Enabled = False
-                        .BackColor = Color.FromArgb(&H8000000F)
+                        .BackColor = SystemColors.Control
                     End If
                     Me.LayoutPanel1(rowNbr).Controls.Add(Textbox1(VarNbr))
 
@@ -1299,7 +1299,7 @@ Partial Public NotInheritable Class PanelFrm
                     .TabIndex = PanelObjects(VarNbr).TabIndex * YIndent
                     If PanelObjects(VarNbr).Disabled = 1 Then
                         .Enabled = False
-                        .BackColor = Color.FromArgb(&H8000000F)
+                        .BackColor = SystemColors.Control
                     End If
                     Me.LayoutPanel1(rowNbr).Controls.Add(RadioButton1(VarNbr))
 
@@ -1329,7 +1329,7 @@ Partial Public NotInheritable Class PanelFrm
 
                     If PanelObjects(VarNbr).Disabled = 1 Then
                         .Enabled = False
-                        .BackColor = Color.FromArgb(&H8000000F)
+                        .BackColor = SystemColors.Control
                     End If
                     Me.LayoutPanel1(rowNbr).Controls.Add(Textbox1(VarNbr))
 
@@ -1480,7 +1480,7 @@ Partial Public NotInheritable Class PanelFrm
                     .TabIndex = PanelObjects(VarNbr).TabIndex * YIndent
                     If PanelObjects(VarNbr).Disabled = 1 Then
                         .Enabled = False
-                        .BackColor = Color.FromArgb(&H8000000F)
+                        .BackColor = SystemColors.Control
                     End If
                     Me.LayoutPanel1(rowNbr).Controls.Add(Checkbox1(VarNbr))
 
@@ -1592,7 +1592,7 @@ Partial Public NotInheritable Class PanelFrm
 
                     If PanelObjects(VarNbr).Disabled = 1 Then
                         .Enabled = False
-                        .BackColor = Color.FromArgb(&H8000000F)
+                        .BackColor = SystemColors.Control
                     End If
                     Me.LayoutPanel1(rowNbr).Controls.Add(Combobox1(VarNbr))
 
@@ -1655,7 +1655,7 @@ Partial Public NotInheritable Class PanelFrm
 
                     If PanelObjects(VarNbr).Disabled = 1 Then
                         .Enabled = False
-                        .BackColor = Color.FromArgb(&H8000000F)
+                        .BackColor = SystemColors.Control
                     End If
                     Me.LayoutPanel1(rowNbr).Controls.Add(Combobox1(VarNbr))
 
