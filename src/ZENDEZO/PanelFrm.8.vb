@@ -1125,6 +1125,8 @@ RepeatProcedure:
                     SetMenuItemsEnabled(Me, True, True)
                     ' Re-arms the gate so the next call can start a run.
                     GlobalSettings.UpdateVersionMajor = 0
+                Else
+                    GlobalSettings.UpdateVersionMajor = 0
                 End If
 
                 ' Cleanup runs whenever the guard and the label prompt let the call through, even
@@ -1141,15 +1143,15 @@ RepeatProcedure:
                 ' Paired with the layout mode 0 set before the run. It runs even when the dispatch
                 ' block was skipped.
                 AutoReportModule.ApplyLayoutMode(3, 0)
+
+                ' Clears the re-entry guard raised before the run.
+                StopFlag = False
             Else
                 ' Records that a run was requested while another was in progress. Any non-zero
                 ' value stops the next call from starting a run until the running call sets it
                 ' back to 0.
                 GlobalSettings.UpdateVersionMajor = 2  'procedure still running
             End If
-
-            ' Clears the re-entry guard raised before the run.
-            StopFlag = False
         Else   'tell user to register
             ' A licence state not listed here shows no message, but the registration form below
             ' still opens.

@@ -47,4 +47,34 @@ Public Class RunProcedureTests
         Assert.False(panel.GetRedButton().Enabled)
     End Sub
 
+    <Fact>
+    Public Sub RunAskedForDuringARunIsRefusedAndTheNextRunStillGoes()
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.TwoSampleTTestPanel()
+        panel.ProcIdNum = 414
+        GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Trial
+        Dim keepFault As Threading.ThreadExceptionEventHandler = Sub(sender, e) Return
+        AddHandler System.Windows.Forms.Application.ThreadException, keepFault
+        Try
+            ' Run pressed again while a run goes (its guard raised, the gate at 1) is refused: the
+            ' gate is marked and the running call keeps its guard.
+            panel.StopFlag = True
+            GlobalSettings.UpdateVersionMajor = 1
+            panel.RunProcedure()
+            Assert.True(panel.StopFlag)
+            Assert.Equal(2, GlobalSettings.UpdateVersionMajor)
+
+            ' When that second press came while the run pumped messages before its gate, the run
+            ' finds the gate marked and skips its dispatch; it re-arms the gate, so the next Run goes.
+            panel.StopFlag = False
+            panel.RunProcedure()
+            Assert.Equal(0, GlobalSettings.UpdateVersionMajor)
+            panel.RunProcedure()
+        Finally
+            RemoveHandler System.Windows.Forms.Application.ThreadException, keepFault
+        End Try
+        Assert.Contains("31380.0085", GlobalSettings.LastOutputForm.TextControl1.Text)
+        GlobalSettings.LastOutputForm.Hide()
+        Assert.False(panel.StopFlag)
+    End Sub
+
 End Class
