@@ -94,7 +94,7 @@ Partial Public NotInheritable Class PanelFrm
 
             .GetOrangeButton3().Enabled = TF
 
-            GetPanel44().Enabled = TF
+            .GetPanel44().Enabled = TF
 
             'Enable or disable the other windows
             If CheckOptions = True Then
