@@ -294,6 +294,8 @@ Partial Public NotInheritable Class PasswordForm
 			ctrl.Height = L.Height
 		End If
 
+		g.Dispose()
+
 	End Sub
 
 End Class
