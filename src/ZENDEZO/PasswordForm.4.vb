@@ -43,9 +43,10 @@ Partial Public NotInheritable Class PasswordForm
 
             ' Entries are shifted down over every match and the array is then cut to the kept
             ' length; slot 0 is not a form number but the count, adjusted on the next line.
+            Dim Removed As Boolean = Pos < GlobalSettings.SingleIndexBuffer.Length - 1
             ReDim Preserve GlobalSettings.SingleIndexBuffer(Pos)
 
-            GlobalSettings.SingleIndexBuffer(0) = GlobalSettings.SingleIndexBuffer(0) - 1
+            If Removed Then GlobalSettings.SingleIndexBuffer(0) = GlobalSettings.SingleIndexBuffer(0) - 1
 
             ' The outline is reloaded after each change so it reflects the updated list.
             OutlineUpdater.LoadOutline()
