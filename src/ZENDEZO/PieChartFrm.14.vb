@@ -263,6 +263,7 @@ Partial Public NotInheritable Class PieChartFrm
         Dim chk As Boolean
         Dim index As Integer
         Dim gr As LegendGroupType()
+        If GetCheckedListBox12().SelectedIndex < 0 Then Return
         ' The list is zero-based and GroupOrder is one-based: selecting the first row (index 0)
         ' reads GroupOrder(1). The result is the group's position in GLab, not the row number.
         index = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)

@@ -18,6 +18,7 @@ Partial Public NotInheritable Class PieChartFrm
         Dim Lab As Enums._CustomLabelType, i As Integer
 
         ' Needs a selected item: with none, SelectedIndex is -1 and GetItemChecked throws.
+        If CheckedList18.SelectedIndex < 0 Then Return
         Dim Ck As Boolean = CheckedList18.GetItemChecked(CheckedList18.SelectedIndex)
         ' Stored label sets are 1-based, so list position 0 maps to entry 1.
         Dim j As Integer = CheckedList18.SelectedIndex + 1
@@ -170,6 +171,7 @@ Partial Public NotInheritable Class PieChartFrm
     ''' Same pattern for connecting lines: store the check state, then load the line's settings.
     ''' </summary>
     Private Sub ConnectingLineItemCheckChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        If CheckedList96.SelectedIndex < 0 Then Return
         Dim Ck As Boolean = CheckedList96.GetItemChecked(CheckedList96.SelectedIndex)
         Dim i As Integer = CheckedList96.SelectedIndex + 1
 
@@ -220,6 +222,7 @@ Partial Public NotInheritable Class PieChartFrm
         ' The raw index is kept here and 1 is added when indexing, giving the same 1-based mapping
         ' as the other lists.
         Dim i As Integer = CheckedListBox16.SelectedIndex
+        If i < 0 Then Return
         Dim Ck As Boolean = CheckedListBox16.GetItemChecked(i)
         With _pieChart.Line(i + 1)
 
@@ -272,7 +275,8 @@ Partial Public NotInheritable Class PieChartFrm
     End Sub
 
     Private Sub SymbolSelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
-        ' There is no selection guard here, so with nothing selected i is 0.
+        ' With nothing selected SelectedIndex is -1, so nothing is loaded.
+        If CheckedListBox18.SelectedIndex < 0 Then Return
         Dim i As Integer = CheckedListBox18.SelectedIndex + 1
         With _pieChart.ExtraSymbols.Ref(i)
             If .Active = 0 Then
