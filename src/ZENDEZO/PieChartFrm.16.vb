@@ -369,7 +369,7 @@ Namespace ZENDEZO
             FillConnectingLineItems(0)
             Dim lineStartItems As String = StringTable.ReadString(315140)
             Dim lineEndItems As String = StringTable.ReadString(315163)
-            SetComboBoxSelectedIndex(DropDownGLineStart, lineStartItems, _pieChart.ConnectingLines.GLine(0).CustomStart)
+            SetComboBoxSelectedIndex(DropDownGLineStart, lineStartItems, _pieChart.ConnectingLines.GLine(0).StartReference)
             SetComboBoxSelectedIndex(DropDownGLineEnd, lineEndItems, _pieChart.ConnectingLines.GLine(0).EndReference)
             SetComboBoxSelectedIndex(DropDownGLineCustomStart, lineStartItems, _pieChart.ConnectingLines.GLine(1).StartReference)
             SetComboBoxSelectedIndex(DropDownGLineCustomEnd, lineEndItems, _pieChart.ConnectingLines.GLine(1).EndReference)
