@@ -79,20 +79,27 @@ Partial Public NotInheritable Class BAPlotFrm
             Case ComboBoxSlot51.Name 'Y-Axis crosses X
                 _plot.Axis(1).CrossesAxis = (ComboBoxSlot51.Text)
             Case ComboBox32.Name 'Min frame X
-                ' Typing a frame limit sets the style index to 1 before the value is parsed. CDbl
-                ' throws on text that is not a number, such as empty text or a lone minus sign
-                ' while typing, so the index is already set if parsing fails.
-                _plotStyleIndex = 1
-                _plot.Ex.XMin = CDbl(ComboBox32.Text)
+                ' Typing a frame limit sets the style index to 1 and the value. Text that is not a
+                ' number, such as empty text or a lone minus sign, is skipped.
+                If IsNumeric(ComboBox32.Text) Then
+                    _plotStyleIndex = 1
+                    _plot.Ex.XMin = CDbl(ComboBox32.Text)
+                End If
             Case ComboBox28.Name 'Max Frame X
-                _plotStyleIndex = 1
-                _plot.Ex.XMax = CDbl(ComboBox28.Text)
+                If IsNumeric(ComboBox28.Text) Then
+                    _plotStyleIndex = 1
+                    _plot.Ex.XMax = CDbl(ComboBox28.Text)
+                End If
             Case ComboBox40.Name 'Min Frame Y
-                _plotStyleIndex = 1
-                _plot.Ex.YMin = CDbl(ComboBox40.Text)
+                If IsNumeric(ComboBox40.Text) Then
+                    _plotStyleIndex = 1
+                    _plot.Ex.YMin = CDbl(ComboBox40.Text)
+                End If
             Case ComboBox36.Name 'Max Frame Y
-                _plotStyleIndex = 1
-                _plot.Ex.YMax = CDbl(ComboBox36.Text)
+                If IsNumeric(ComboBox36.Text) Then
+                    _plotStyleIndex = 1
+                    _plot.Ex.YMax = CDbl(ComboBox36.Text)
+                End If
             Case ComboBox04.Name 'Line Type II - X
                 _plot.GridLine1(0).Txt = ComboBox04.Text
                 ' Extra lines are rebuilt from all four grid line settings after any one of them

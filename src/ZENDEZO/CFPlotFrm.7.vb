@@ -93,20 +93,27 @@ Namespace ZENDEZO
 				_scatterPlot.Axis(1).CrossesAxis = CType(ComboBox15, System.Windows.Forms.ComboBox).Text
 
 			ElseIf Z = SelectionBox5.Name Then
-				' The flag is set before CDbl runs. Empty or non-numeric text makes CDbl throw,
-				' which leaves the flag at 1 and the range unchanged.
-				_exUpdateFlag = 1
-				_scatterPlot.Ex.XMin = CDbl(CType(SelectionBox5, System.Windows.Forms.ComboBox).Text)
+				' Empty or non-numeric text is skipped, and the flag is set only with the value.
+				If IsNumeric(CType(SelectionBox5, System.Windows.Forms.ComboBox).Text) Then
+					_exUpdateFlag = 1
+					_scatterPlot.Ex.XMin = CDbl(CType(SelectionBox5, System.Windows.Forms.ComboBox).Text)
+				End If
 			ElseIf Z = SelectionBox4.Name Then
-				_exUpdateFlag = 1
-				_scatterPlot.Ex.XMax = CDbl(CType(SelectionBox4, System.Windows.Forms.ComboBox).Text)
+				If IsNumeric(CType(SelectionBox4, System.Windows.Forms.ComboBox).Text) Then
+					_exUpdateFlag = 1
+					_scatterPlot.Ex.XMax = CDbl(CType(SelectionBox4, System.Windows.Forms.ComboBox).Text)
+				End If
 
 			ElseIf Z = SelectionBox7.Name Then
-				_exUpdateFlag = 1
-				_scatterPlot.Ex.YMin = CDbl(CType(SelectionBox7, System.Windows.Forms.ComboBox).Text)
+				If IsNumeric(CType(SelectionBox7, System.Windows.Forms.ComboBox).Text) Then
+					_exUpdateFlag = 1
+					_scatterPlot.Ex.YMin = CDbl(CType(SelectionBox7, System.Windows.Forms.ComboBox).Text)
+				End If
 			ElseIf Z = SelectionBox6.Name Then
-				_exUpdateFlag = 1
-				_scatterPlot.Ex.YMax = CDbl(CType(SelectionBox6, System.Windows.Forms.ComboBox).Text)
+				If IsNumeric(CType(SelectionBox6, System.Windows.Forms.ComboBox).Text) Then
+					_exUpdateFlag = 1
+					_scatterPlot.Ex.YMax = CDbl(CType(SelectionBox6, System.Windows.Forms.ComboBox).Text)
+				End If
 
 			ElseIf Z = SelectionBox3.Name Then
 				_scatterPlot.GridLine1(0).Txt = CType(SelectionBox3, System.Windows.Forms.ComboBox).Text

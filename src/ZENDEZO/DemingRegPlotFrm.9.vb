@@ -84,18 +84,27 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 			ElseIf CtrlName = ComboBox47.Name Then
 				Plot.Axis(1).CrossesAxis = ComboBox47.Text
 			ElseIf CtrlName = ComboBox33.Name Then
-				' A flag of 1 records that the user has edited an exclusion bound.
-				_exRangeChanged = 1
-				Plot.DataLimits.XMin = ComboBox33.Text
+				' A flag of 1 records that the user has edited an exclusion bound. Text that is not a
+				' number is skipped.
+				If IsNumeric(ComboBox33.Text) Then
+					_exRangeChanged = 1
+					Plot.DataLimits.XMin = ComboBox33.Text
+				End If
 			ElseIf CtrlName = ComboBox12.Name Then
-				_exRangeChanged = 1
-				Plot.DataLimits.XMax = ComboBox12.Text
+				If IsNumeric(ComboBox12.Text) Then
+					_exRangeChanged = 1
+					Plot.DataLimits.XMax = ComboBox12.Text
+				End If
 			ElseIf CtrlName = ComboBox7.Name Then
-				_exRangeChanged = 1
-				Plot.DataLimits.YMin = ComboBox7.Text
+				If IsNumeric(ComboBox7.Text) Then
+					_exRangeChanged = 1
+					Plot.DataLimits.YMin = ComboBox7.Text
+				End If
 			ElseIf CtrlName = ComboBox54.Name Then
-				_exRangeChanged = 1
-				Plot.DataLimits.YMax = ComboBox54.Text
+				If IsNumeric(ComboBox54.Text) Then
+					_exRangeChanged = 1
+					Plot.DataLimits.YMax = ComboBox54.Text
+				End If
 			ElseIf CtrlName = ComboBox53.Name Then
 				Plot.GridLine1(0).Txt = ComboBox53.Text
 				' BuildExtraLines always gets all four grid-line entries, not just the edited one.

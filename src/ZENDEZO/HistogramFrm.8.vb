@@ -116,13 +116,17 @@ Partial Public NotInheritable Class HistogramFrm
             _histogram.Axis(1).CrossesAxis = GetComboBox15().Text
 
          Case GetComboBox41().Name
-            ' Marks that the X extent limits were edited.
-            _exGroupsChanged = 1
-            _histogram.ExtentLimits.XMin = GetComboBox41().Text
+            ' Marks that the X extent limits were edited. Text that is not a number is skipped.
+            If IsNumeric(GetComboBox41().Text) Then
+               _exGroupsChanged = 1
+               _histogram.ExtentLimits.XMin = GetComboBox41().Text
+            End If
 
          Case GetComboBox40().Name
-            _exGroupsChanged = 1
-            _histogram.ExtentLimits.XMax = GetComboBox40().Text
+            If IsNumeric(GetComboBox40().Text) Then
+               _exGroupsChanged = 1
+               _histogram.ExtentLimits.XMax = GetComboBox40().Text
+            End If
 
             '************************************************************************ Gridlines
 

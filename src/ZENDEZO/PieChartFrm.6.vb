@@ -43,10 +43,10 @@ Partial Public NotInheritable Class PieChartFrm
                 Case ComboBox15.Name : _pieChart.Axis(0).CrossesAxis = ComboBox15.Text
                 Case ComboBox16.Name : _pieChart.Axis(1).CrossesAxis = ComboBox16.Text
 
-                ' Marks the Y range as set by the user. CDbl throws on text that is not a number,
-                ' so a partly typed value fails here.
-                Case ComboBoxNinth.Name : _exYRangeChanged = 1 : _pieChart.DataLimits.YMin = CDbl(ComboBoxNinth.Text)
-                Case ComboBoxEighth.Name : _exYRangeChanged = 1 : _pieChart.DataLimits.YMax = CDbl(ComboBoxEighth.Text)
+                ' Marks the Y range as set by the user. Text that is not a number, such as a
+                ' partly typed value, is skipped.
+                Case ComboBoxNinth.Name : If IsNumeric(ComboBoxNinth.Text) Then _exYRangeChanged = 1 : _pieChart.DataLimits.YMin = CDbl(ComboBoxNinth.Text)
+                Case ComboBoxEighth.Name : If IsNumeric(ComboBoxEighth.Text) Then _exYRangeChanged = 1 : _pieChart.DataLimits.YMax = CDbl(ComboBoxEighth.Text)
 
                 ' Any of the four grid line texts rebuilds the extra lines from all four. The
                 ' legend groups are rebuilt after that, so they see the new lines.

@@ -87,14 +87,16 @@ Partial Public NotInheritable Class ProbPlotFrm
 
 
                 Case ComboBox19.Name
-                    ' _counter15 is set before the conversion, so it stays 1 even if CDbl fails.
-                    ' Non-numeric or empty text makes CDbl throw, and the exception leaves this
-                    ' handler before the redraw.
-                    _counter15 = 1
-                    _probPlot.ExLimits.YMin = CDbl(ComboBox19.Text)
+                    ' Non-numeric or empty text is skipped: neither _counter15 nor the limit changes.
+                    If IsNumeric(ComboBox19.Text) Then
+                        _counter15 = 1
+                        _probPlot.ExLimits.YMin = CDbl(ComboBox19.Text)
+                    End If
                 Case ComboBox18.Name
-                    _counter15 = 1
-                    _probPlot.ExLimits.YMax = CDbl(ComboBox18.Text)
+                    If IsNumeric(ComboBox18.Text) Then
+                        _counter15 = 1
+                        _probPlot.ExLimits.YMax = CDbl(ComboBox18.Text)
+                    End If
                 Case ComboBox15.Name
                     _probPlot.GridLine1(0).Txt = ComboBox15.Text
                     ' Changing any of the four grid line texts rebuilds the extra lines from all

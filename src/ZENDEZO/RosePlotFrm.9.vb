@@ -35,13 +35,16 @@ Partial Public NotInheritable Class RosePlotFrm
 				_rosePlot.Legend.Label2.Text = ComboBox94.Text
 			'Control
 			Case ScaleComboBox.Name
-				_axisRangeChanged = 1
-				' CDbl throws on text that isn't a number. The flag above is already set by then,
-				' and no redraw starts.
-				_rosePlot.Extents.YMin = CDbl(ScaleComboBox.Text)
+				If IsNumeric(ScaleComboBox.Text) Then
+					_axisRangeChanged = 1
+					' Text that isn't a number is skipped, and the flag is set only with the value.
+					_rosePlot.Extents.YMin = CDbl(ScaleComboBox.Text)
+				End If
 			Case SeriesComboBox2.Name
-				_axisRangeChanged = 1
-				_rosePlot.Extents.YMax = CDbl(SeriesComboBox2.Text)
+				If IsNumeric(SeriesComboBox2.Text) Then
+					_axisRangeChanged = 1
+					_rosePlot.Extents.YMax = CDbl(SeriesComboBox2.Text)
+				End If
 			Case SeriesComboBox.Name
 				_rosePlot.ReferenceAngle = ListSamples.ClampAbsInteger(SeriesComboBox.Text, 0, 360)
 			Case ScaleComboBox2.Name

@@ -78,26 +78,37 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
             Case GetComboBoxSlot40().Name, GetComboBoxNC108().Name
                 Plot.Axis(4).CrossesAxis = GetComboBoxSlot40().Text & StringTable.ReadString(78222) & GetComboBoxNC108().Text
             Case ComboBoxThirteenth.Name
-                ' The flag is set before CDbl runs. If the text is not numeric, such as empty
-                ' text, CDbl throws. The flag stays set, the limit keeps its old value, and no
-                ' redraw happens.
-                _extentDirty = 1
-                Plot.Limits.XMin = CDbl(ComboBoxThirteenth.Text)
+                ' Text that is not numeric, such as empty text, is skipped: the flag and the limit
+                ' keep their values.
+                If IsNumeric(ComboBoxThirteenth.Text) Then
+                    _extentDirty = 1
+                    Plot.Limits.XMin = CDbl(ComboBoxThirteenth.Text)
+                End If
             Case ComboBoxTwelfth.Name
-                _extentDirty = 1
-                Plot.Limits.XMax = CDbl(ComboBoxTwelfth.Text)
+                If IsNumeric(ComboBoxTwelfth.Text) Then
+                    _extentDirty = 1
+                    Plot.Limits.XMax = CDbl(ComboBoxTwelfth.Text)
+                End If
             Case LegendComboBox.Name
-                _extentDirty = 1
-                Plot.Limits.YMin = CDbl(LegendComboBox.Text)
+                If IsNumeric(LegendComboBox.Text) Then
+                    _extentDirty = 1
+                    Plot.Limits.YMin = CDbl(LegendComboBox.Text)
+                End If
             Case AxisComboBox.Name
-                _extentDirty = 1
-                Plot.Limits.YMax = CDbl(AxisComboBox.Text)
+                If IsNumeric(AxisComboBox.Text) Then
+                    _extentDirty = 1
+                    Plot.Limits.YMax = CDbl(AxisComboBox.Text)
+                End If
             Case ComboBox022.Name
-                _extentDirty = 1
-                Plot.Limits.ZMin = CDbl(ComboBox022.Text)
+                If IsNumeric(ComboBox022.Text) Then
+                    _extentDirty = 1
+                    Plot.Limits.ZMin = CDbl(ComboBox022.Text)
+                End If
             Case ComboBox032.Name
-                _extentDirty = 1
-                Plot.Limits.ZMax = CDbl(ComboBox032.Text)
+                If IsNumeric(ComboBox032.Text) Then
+                    _extentDirty = 1
+                    Plot.Limits.ZMax = CDbl(ComboBox032.Text)
+                End If
         End Select
         ' Every accepted edit redraws immediately, including edits from boxes that match no case.
         RedrawChart(False)

@@ -108,20 +108,27 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                     _scatterPlot.Axis(1).CrossesAxis = ComboBox14.Text
 
             Case ComboBox05.Name
-                    ' The flag is set before CDbl runs. CDbl throws on text that isn't a number,
-                    ' such as an empty string, so the flag can be 1 while the range keeps its old
-                    ' value and the redraw below is skipped.
-                    _exRangeChanged = 1
-                    _scatterPlot.Ex.XMin = CDbl(ComboBox05.Text)
+                    ' Text that isn't a number, such as an empty string, is skipped, and the flag
+                    ' is set only with the value.
+                    If IsNumeric(ComboBox05.Text) Then
+                        _exRangeChanged = 1
+                        _scatterPlot.Ex.XMin = CDbl(ComboBox05.Text)
+                    End If
             Case ComboBox04.Name
-                    _exRangeChanged = 1
-                    _scatterPlot.Ex.XMax = CDbl(ComboBox04.Text)
+                    If IsNumeric(ComboBox04.Text) Then
+                        _exRangeChanged = 1
+                        _scatterPlot.Ex.XMax = CDbl(ComboBox04.Text)
+                    End If
             Case ComboBox07.Name
-                    _exRangeChanged = 1
-                    _scatterPlot.Ex.YMin = CDbl(ComboBox07.Text)
+                    If IsNumeric(ComboBox07.Text) Then
+                        _exRangeChanged = 1
+                        _scatterPlot.Ex.YMin = CDbl(ComboBox07.Text)
+                    End If
             Case (ComboBox06.Name)
-                    _exRangeChanged = 1
-                    _scatterPlot.Ex.YMax = CDbl(ComboBox06.Text)
+                    If IsNumeric(ComboBox06.Text) Then
+                        _exRangeChanged = 1
+                        _scatterPlot.Ex.YMax = CDbl(ComboBox06.Text)
+                    End If
 
             Case (ComboBox032.Name)
                     ' The new text is stored before the rebuild so that the extra lines come from

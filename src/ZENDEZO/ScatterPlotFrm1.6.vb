@@ -85,19 +85,26 @@ Partial Public NotInheritable Class ScatterPlotFrm1
             ElseIf (FocusName = ComboBox26.Name) Then
                 _scatterPlot.Axis(1).CrossesAxis = ComboBox26.Text
             ElseIf (FocusName = ComboBoxNC4.Name) Then
-                ' The flag is set before CDbl runs, so it stays 1 even when the text is not a
-                ' number and CDbl throws InvalidCastException.
-                _exGroupChanged = 1
-                _scatterPlot.Ex.XMin = CDbl(ComboBoxNC4.Text)
+                ' Text that is not a number is skipped, and the flag is set only with the value.
+                If IsNumeric(ComboBoxNC4.Text) Then
+                    _exGroupChanged = 1
+                    _scatterPlot.Ex.XMin = CDbl(ComboBoxNC4.Text)
+                End If
             ElseIf (FocusName = ComboBoxNC3.Name) Then
-                _exGroupChanged = 1
-                _scatterPlot.Ex.XMax = CDbl(ComboBoxNC3.Text)
+                If IsNumeric(ComboBoxNC3.Text) Then
+                    _exGroupChanged = 1
+                    _scatterPlot.Ex.XMax = CDbl(ComboBoxNC3.Text)
+                End If
             ElseIf (FocusName = ComboBoxNC6.Name) Then
-                _exGroupChanged = 1
-                _scatterPlot.Ex.YMin = CDbl(ComboBoxNC6.Text)
+                If IsNumeric(ComboBoxNC6.Text) Then
+                    _exGroupChanged = 1
+                    _scatterPlot.Ex.YMin = CDbl(ComboBoxNC6.Text)
+                End If
             ElseIf (FocusName = ComboBoxNC5.Name) Then
-                _exGroupChanged = 1
-                _scatterPlot.Ex.YMax = CDbl(ComboBoxNC5.Text)
+                If IsNumeric(ComboBoxNC5.Text) Then
+                    _exGroupChanged = 1
+                    _scatterPlot.Ex.YMax = CDbl(ComboBoxNC5.Text)
+                End If
             ElseIf (FocusName = ComboBoxNC2.Name) Then
                 ' Each grid line box stores its text first. BuildExtraLines is then given all four
                 ' grid lines, so the extra lines always reflect every current grid line text.

@@ -95,28 +95,41 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
             '--------Do Min and Max----------------------------------
             ElseIf ICtl = ComboBox10.Name Then
                 ' Each contour limit edit sets _numPointsFlag to 1 before storing the new limit.
-                _numPointsFlag = 1
-                SurfacePlot.ContourLimits.XMin = ComboBox10.Text
+                ' Text that is not a number is skipped.
+                If IsNumeric(ComboBox10.Text) Then
+                    _numPointsFlag = 1
+                    SurfacePlot.ContourLimits.XMin = ComboBox10.Text
+                End If
 
             ElseIf ICtl = ComboBox09.Name Then
-                _numPointsFlag = 1
-                SurfacePlot.ContourLimits.XMax = ComboBox09.Text
+                If IsNumeric(ComboBox09.Text) Then
+                    _numPointsFlag = 1
+                    SurfacePlot.ContourLimits.XMax = ComboBox09.Text
+                End If
 
             ElseIf ICtl = ComboBox12.Name Then
-                _numPointsFlag = 1
-                SurfacePlot.ContourLimits.YMin = ComboBox12.Text
+                If IsNumeric(ComboBox12.Text) Then
+                    _numPointsFlag = 1
+                    SurfacePlot.ContourLimits.YMin = ComboBox12.Text
+                End If
 
             ElseIf ICtl = ComboBox112.Name Then
-                _numPointsFlag = 1
-                SurfacePlot.ContourLimits.YMax = ComboBox112.Text
+                If IsNumeric(ComboBox112.Text) Then
+                    _numPointsFlag = 1
+                    SurfacePlot.ContourLimits.YMax = ComboBox112.Text
+                End If
 
             ElseIf ICtl = ComboBox01.Name Then
-                _numPointsFlag = 1
-                SurfacePlot.ContourLimits.ZMin = ComboBox01.Text
+                If IsNumeric(ComboBox01.Text) Then
+                    _numPointsFlag = 1
+                    SurfacePlot.ContourLimits.ZMin = ComboBox01.Text
+                End If
 
             ElseIf ICtl = ZMaxCombo.Name Then
-                _numPointsFlag = 1
-                SurfacePlot.ContourLimits.ZMax = ZMaxCombo.Text
+                If IsNumeric(ZMaxCombo.Text) Then
+                    _numPointsFlag = 1
+                    SurfacePlot.ContourLimits.ZMax = ZMaxCombo.Text
+                End If
 
             'SetObs.................................................................
             ElseIf ICtl = Combo02.Name Then
