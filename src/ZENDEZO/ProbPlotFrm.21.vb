@@ -14,7 +14,7 @@ Partial Public NotInheritable Class ProbPlotFrm
         'Make this function transplant.
 
         For Each TP As System.Windows.Forms.TabPage In MainTabControl.TabPages
-            For Each CT As System.Windows.Forms.Control In TP.Controls
+            For Each CT As System.Windows.Forms.Control In New System.Collections.ArrayList(TP.Controls)
                 BlueBorderPanelTwo.Controls.Add(CT)
             Next
         Next
