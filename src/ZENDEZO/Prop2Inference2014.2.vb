@@ -27,6 +27,8 @@ Namespace ZENDEZO
 			_choiceFlags.MaxAllowed = 200
 			' With MaxAllowed of 200, Hypo holds indices 0 to 200.
 			ReDim _choiceFlags.Hypo(_choiceFlags.MaxAllowed)
+			_sectionCount = GlobalSettings.ValueFontSize
+			_rowCount = GlobalSettings.RightMarginValue
 			' Errors raised before this line reach the caller instead of the handler below.
 			On Error GoTo ErrorHandler
 			_bootSettings.RandomSeed = SpecialFunctions.ToDouble2(_panelObjects(35).V(0))
