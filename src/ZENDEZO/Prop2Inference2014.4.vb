@@ -187,13 +187,13 @@ Partial Public NotInheritable Class Prop2Inference2014
 		If (_choiceFlags.Choice30 Or _choiceFlags.Choice31 Or _choiceFlags.Choice32 Or _choiceFlags.Choice33 Or _choiceFlags.Choice34 Or _choiceFlags.Choice35 Or
 			_choiceFlags.Choice36 Or _choiceFlags.Choice37 Or _choiceFlags.Choice38 Or _choiceFlags.Choice39 Or _choiceFlags.Choice40 Or _choiceFlags.Choice41 Or
 			_choiceFlags.Choice42 Or _choiceFlags.Choice43 Or _choiceFlags.Choice49 Or _choiceFlags.Choice50 Or _choiceFlags.Choice51 Or _choiceFlags.Choice63 Or
-			_choiceFlags.Choice64 Or _choiceFlags.Choice65 Or _choiceFlags.Choice72 Or _choiceFlags.Choice73 Or _choiceFlags.Choice74 Or _choiceFlags.Choice79 Or
+			_choiceFlags.Choice64 Or _choiceFlags.Choice65 Or _choiceFlags.Choice71 Or _choiceFlags.Choice72 Or _choiceFlags.Choice73 Or _choiceFlags.Choice79 Or
 			_choiceFlags.Choice80 Or _choiceFlags.Choice81 Or _choiceFlags.Choice87 Or _choiceFlags.Choice88 Or _choiceFlags.Choice89 Or _choiceFlags.Choice95 Or
 			_choiceFlags.Choice96 Or _choiceFlags.Choice97 Or _choiceFlags.Choice98 Or _choiceFlags.Choice99 Or _choiceFlags.Choice99 Or _choiceFlags.Choice100 Or
 			_choiceFlags.Choice101 Or _choiceFlags.Choice102 Or _choiceFlags.Choice103 Or _choiceFlags.Choice104 Or _choiceFlags.Choice105 Or _choiceFlags.Choice106 Or
 			_choiceFlags.Choice107 Or _choiceFlags.Choice108 Or _choiceFlags.Choice109 Or _choiceFlags.Choice110 Or _choiceFlags.Choice111 Or _choiceFlags.Choice112 Or
 			_choiceFlags.Choice118 Or _choiceFlags.Choice119 Or _choiceFlags.Choice120 Or _choiceFlags.Choice135 Or _choiceFlags.Choice136 Or _choiceFlags.Choice137 Or
-			_choiceFlags.Choice144 Or _choiceFlags.Choice145 Or _choiceFlags.Choice146 Or _choiceFlags.Choice151 Or _choiceFlags.Choice152 Or _choiceFlags.Choice143 Or
+			_choiceFlags.Choice144 Or _choiceFlags.Choice145 Or _choiceFlags.Choice151 Or _choiceFlags.Choice152 Or _choiceFlags.Choice143 Or
 			_choiceFlags.Choice153 Or _choiceFlags.Choice159 Or _choiceFlags.Choice160 Or _choiceFlags.Choice161 Or _choiceFlags.Choice9 Or _choiceFlags.Choice10 Or
 			_choiceFlags.Choice11 Or _choiceFlags.Choice12 Or _choiceFlags.Choice13 Or _choiceFlags.Choice14 Or _choiceFlags.Choice15 Or _choiceFlags.Choice1 Or
 			_choiceFlags.Choice4 Or _choiceFlags.Choice6) Then
@@ -218,7 +218,7 @@ Partial Public NotInheritable Class Prop2Inference2014
 		' above, every choice from 1 to 29 raises exactly one of Section21, Section22 and
 		' Section23.
 		If (_choiceFlags.Choice47 Or _choiceFlags.Choice48 Or _choiceFlags.Choice55 Or _choiceFlags.Choice56 Or _choiceFlags.Choice60 Or _choiceFlags.Choice61 Or
-			_choiceFlags.Choice62 Or _choiceFlags.Choice69 Or _choiceFlags.Choice70 Or _choiceFlags.Choice71 Or _choiceFlags.Choice77 Or _choiceFlags.Choice78 Or
+			_choiceFlags.Choice62 Or _choiceFlags.Choice69 Or _choiceFlags.Choice70 Or _choiceFlags.Choice77 Or _choiceFlags.Choice78 Or
 			_choiceFlags.Choice85 Or _choiceFlags.Choice86 Or _choiceFlags.Choice93 Or _choiceFlags.Choice94 Or _choiceFlags.Choice116 Or _choiceFlags.Choice117 Or
 			_choiceFlags.Choice124 Or _choiceFlags.Choice125 Or _choiceFlags.Choice127 Or _choiceFlags.Choice128 Or _choiceFlags.Choice130 Or _choiceFlags.Choice131 Or
 			_choiceFlags.Choice133 Or _choiceFlags.Choice134 Or _choiceFlags.Choice141 Or _choiceFlags.Choice142 Or _choiceFlags.Choice149 Or _choiceFlags.Choice150 Or
