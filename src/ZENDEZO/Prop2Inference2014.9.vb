@@ -10,7 +10,7 @@ Partial Public NotInheritable Class Prop2Inference2014
 
         'Write Header
         _formatMode = 0
-        _choiceFlags.SubTitle = "Size: " + Format(100 * (1 - _choiceFlags.Settings.Alpha), "000.00%") + " Confidence Interval"
+        _choiceFlags.SubTitle = "Size: " + Format(1 - _choiceFlags.Settings.Alpha, "000.00%") + " Confidence Interval"
 
         If _panelObjects(207).V(0) Then BuildSummaryTable()
 
