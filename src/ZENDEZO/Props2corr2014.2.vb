@@ -28,6 +28,9 @@ Partial Public NotInheritable Class Props2corr2014
         ' Upper bound HypoCount gives 201 slots, indices 0 to 200.
         _options.HypoTable = New AnalysisModels.HypoType(_options.HypoCount) {}
 
+        _pageWidth = GlobalSettings.ValueFontSize
+        _pageHeight = GlobalSettings.RightMarginValue
+
         ' Errors raised above this line are not caught by this handler.
         On Error GoTo ErrorHandler
 
@@ -58,9 +61,8 @@ Partial Public NotInheritable Class Props2corr2014
 
             Case 0
 
-                ' Case 0 saves these two settings and then zeroes them. They are written back only
-                ' after the settings report. The Finished and ErrorHandler paths leave them as
-                ' they are.
+                ' Case 0 saves these two settings and then zeroes them. They are written back
+                ' after the settings report, and also on the Finished and ErrorHandler paths.
                 _pageWidth = GlobalSettings.ValueFontSize
                 _pageHeight = GlobalSettings.RightMarginValue
 
@@ -218,10 +220,14 @@ NormalEnd:
         Exit Sub
 ErrorHandler:
         Cursor.Current = Cursors.Default
+        GlobalSettings.ValueFontSize = _pageWidth
+        GlobalSettings.RightMarginValue = _pageHeight
         Call SeriesModule.ShowErrorMessage()
         Resume NormalEnd
 Finished:
         Cursor.Current = Cursors.Default
+        GlobalSettings.ValueFontSize = _pageWidth
+        GlobalSettings.RightMarginValue = _pageHeight
         Call SeriesModule.ShowFatalMessage(_crossTab.FormError)
     End Sub
 

@@ -35,16 +35,36 @@ Public Class CorrelatedProportionsTests
         Assert.Contains("-1.443375672974060.07445733658940530.074457336589", report)
     End Sub
 
+    <Fact>
+    Public Sub RejectedNullDifferenceLeavesTheReportOptionsAsSet()
+        ' A null difference of 1 lies outside -1 to 1, so the run stops with a message. The two
+        ' report options that the run switches off while it writes (the options window's check
+        ' boxes, GlobalSettings.ValueFontSize and RightMarginValue) are set back as the user left
+        ' them.
+        Dim fontSize As Integer = GlobalSettings.ValueFontSize
+        Dim rightMargin As Integer = GlobalSettings.RightMarginValue
+        GlobalSettings.ValueFontSize = 1
+        GlobalSettings.RightMarginValue = 1
+        Try
+            Assert.True(ProcedureRun.AnswerFirstButton(Sub() RunPairedTable(349, "1")))
+            Assert.Equal(1, GlobalSettings.ValueFontSize)
+            Assert.Equal(1, GlobalSettings.RightMarginValue)
+        Finally
+            GlobalSettings.ValueFontSize = fontSize
+            GlobalSettings.RightMarginValue = rightMargin
+        End Try
+    End Sub
+
     ''' <summary>
     ''' Runs the procedure on the table 10, 30 / 20, 40 as the panel holds it (input type 0: the
-    ''' counts in slots 1, 3, 2 and 4), 95% limits, alpha 0.05, a null difference 0 and ratio 1,
+    ''' counts in slots 1, 3, 2 and 4), 95% limits, alpha 0.05, a null difference 0 (or the one given) and ratio 1,
     ''' the margins -0.2 to 0.2 and 0.8 to 1.25, and every report switch and test row on.
     ''' </summary>
-    Private Shared Function RunPairedTable(ByVal procId As Integer) As String
+    Private Shared Function RunPairedTable(ByVal procId As Integer, Optional ByVal nullDifference As String = "0") As String
         ProcedureRun.StartWithEmptySheet()
         ProcedureRun.OpenReportWindows()
         Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(520)
-        Dim slots() As Object = {1, "10", 3, "30", 2, "20", 4, "40", 5, "95", 6, "0.05", 470, "0", 473, "1",
+        Dim slots() As Object = {1, "10", 3, "30", 2, "20", 4, "40", 5, "95", 6, "0.05", 470, nullDifference, 473, "1",
                                  487, "0.2", 488, "-0.2", 490, "1.25", 491, "0.8"}
         For i As Integer = 0 To slots.Length - 1 Step 2
             panel.PanelObjects(CInt(slots(i))).V(0) = slots(i + 1)
