@@ -126,7 +126,7 @@ Partial Public NotInheritable Class ReferenceIntervals
                         TotalA = SpecialFunctions.ToDoubleOrDefault(PanelObjects(32).V(0), 0)
                         If Not (TotalA > 0 And TotalA < 100) Then TotalA = 0.025
                         TotalB = SpecialFunctions.ToDoubleOrDefault(PanelObjects(33).V(0), 0)
-                        If Not (TotalB > 0 And TotalB < 100) Then TotalB = 0.025
+                        If Not (TotalB > 0 And TotalB < 100) Then TotalB = 97.5
                 End Select
                 ' Prefix is formatted while Mass is still a percentage. The three values are
                 ' converted to fractions only afterwards, so 95 becomes 0.95.
@@ -139,7 +139,7 @@ Partial Public NotInheritable Class ReferenceIntervals
                 Offsets(9) = TotalB
             Case 1
                 TotalB = SpecialFunctions.ToDoubleOrDefault(PanelObjects(63).V(0), 0)
-                If Not (TotalB > 0 And TotalB < 100) Then TotalB = 0.025
+                If Not (TotalB > 0 And TotalB < 100) Then TotalB = 97.5
                 TotalA = 0.025
                 ' In this mode Mass equals the upper percentage. For example, 90 gives 0.9.
                 Mass = TotalB
@@ -150,12 +150,12 @@ Partial Public NotInheritable Class ReferenceIntervals
                 Offsets(9) = TotalB
             Case 2
                 TotalA = SpecialFunctions.ToDoubleOrDefault(PanelObjects(61).V(0), 0)
+                If Not (TotalA > 0 And TotalA < 100) Then TotalA = 0.025
                 Prefix = ListSamples.FormatNumberValue(TotalA, PercentFormat)
                 TotalB = 0.975
                 ' Mass is the share above the lower limit. For example, TotalA 5 gives Mass 0.95.
                 Mass = 100 - TotalA
                 Mass = Mass / 100
-                If Not (TotalA > 0 And TotalA < 100) Then TotalA = 0.025
                 TotalA = TotalA / 100
                 Offsets(1) = TotalA
                 Offsets(9) = TotalB
