@@ -49,7 +49,7 @@ Partial Public NotInheritable Class GSTwoSurv
                 If (DZ2 <= 0) Then DZ2 = 1
                 _meanType.Info(I) = 0
                 SampSizK1 = (_looks(I).M1.N) * (_looks(I).M2.N)
-                SampSizK2 = ((_looks(I).M2.N) * DZ1 * DZ1) + ((_looks(I).M2.N) * DZ2 * DZ2)
+                SampSizK2 = ((_looks(I).M2.N) * DZ1 * DZ1) + ((_looks(I).M1.N) * DZ2 * DZ2)
                 If (SampSizK2 > 0) Then
                     _meanType.Info(I) = SampSizK1 / SampSizK2
                 Else
