@@ -752,8 +752,8 @@ Partial Public NotInheritable Class GSTwoSurvSM
                     With _looks(sel)
                         _cells(0) = k.ToString()
                         ' Here design 8 is forced to the upper alternative. The header block for
-                        ' this case instead tests for design 5, so the heading labels follow
-                        ' whatever alternative _looks(0) held on entry.
+                        ' this case does the same before this row code runs, so the heading
+                        ' labels match the rows.
                         If _looks(0).GSDesign = 8 Then
                             _looks(0).AlternativeHypo = 2
                         End If
