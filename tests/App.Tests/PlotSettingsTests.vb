@@ -1,7 +1,8 @@
 ''' <summary>
 ''' The forest-plot dialog (ForestPlotFrm): its add buttons for extra lines and extra symbol groups
 ''' grow the plot's settings and list the new entries, numbered, in the dialog's lists; the
-''' contour plot's symbol-label text reset restores the label the list row names.
+''' contour plot's symbol-label text reset restores the label the list row names; the pie chart's
+''' Y range box keeps the last number when it is left empty.
 ''' </summary>
 Public Class PlotSettingsTests
 
@@ -115,6 +116,26 @@ Public Class PlotSettingsTests
             frm.ApplyContourPlotSetting()
             Assert.Equal("saved", frm.ContourPlot.Legend.SymbolLabels(3).TxT.Text)
             Assert.Equal("second", frm.ContourPlot.Legend.SymbolLabels(2).TxT.Text)
+        Finally
+            frm.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PieChartRangeBoxLeftEmptyKeepsTheLastNumber()
+        ' The user types 2.5 into the Y minimum box and leaves it, then empties the box and leaves
+        ' it again: the range keeps 2.5 and no error is raised.
+        Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+        Dim frm As New ZENDEZO.PieChartFrm
+        Try
+            GetType(ZENDEZO.PieChartFrm).GetField("_isLoaded", flags).SetValue(frm, True)
+            Dim leave As MethodInfo = GetType(ZENDEZO.PieChartFrm).GetMethod("OnComboBoxTextChanged", flags)
+            frm.ComboBoxNinth.Text = "2.5"
+            leave.Invoke(frm, {frm.ComboBoxNinth, EventArgs.Empty})
+            frm.ComboBoxNinth.Text = ""
+            leave.Invoke(frm, {frm.ComboBoxNinth, EventArgs.Empty})
+            Dim pie As LegendStructures.PieChartType = CType(GetType(ZENDEZO.PieChartFrm).GetField("_pieChart", flags).GetValue(frm), LegendStructures.PieChartType)
+            Assert.Equal(2.5, pie.DataLimits.YMin)
         Finally
             frm.Dispose()
         End Try
