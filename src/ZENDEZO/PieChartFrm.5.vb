@@ -469,7 +469,7 @@ Namespace ZENDEZO
                         Dim NumSyms As Integer = _pieChart.NumSyms
                         Dim GroupIndex As Integer = GetCheckedListBox12().SelectedIndex + 1
                         ' Moves the selected group down. At NumSyms it is already the last and
-                        ' nothing changes or redraws.
+                        ' 0 means no selection; neither changes the order or redraws.
                         Select Case GroupIndex
                             Case 0, NumSyms
                                 Redraw = False
