@@ -14,16 +14,7 @@ Public Class RunProcedureTests
         ' The plain trial state, a fresh licence record's own, is one the licence check lets run.
         GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Trial
 
-        ' The report window's Load stops at HelpMenuHandlers.AttachMenuHandlers (a menu name kept in
-        ' the blank string store); Mono then closes every form unless the application handles the
-        ' fault, as .NET lets the user go on.
-        Dim keepFault As Threading.ThreadExceptionEventHandler = Sub(sender, e) Return
-        AddHandler System.Windows.Forms.Application.ThreadException, keepFault
-        Try
-            panel.RunProcedure()
-        Finally
-            RemoveHandler System.Windows.Forms.Application.ThreadException, keepFault
-        End Try
+        KeepingFaults(AddressOf panel.RunProcedure)
 
         ' The cells of a row stand side by side (their separators are blank): group, N, mean,
         ' standard deviation; then difference, standard error, t, df and the probability.
@@ -52,29 +43,43 @@ Public Class RunProcedureTests
         Dim panel As ZENDEZO.PanelFrm = ProcedureRun.TwoSampleTTestPanel()
         panel.ProcIdNum = 414
         GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Trial
-        Dim keepFault As Threading.ThreadExceptionEventHandler = Sub(sender, e) Return
-        AddHandler System.Windows.Forms.Application.ThreadException, keepFault
-        Try
-            ' Run pressed again while a run goes (its guard raised, the gate at 1) is refused: the
-            ' gate is marked and the running call keeps its guard.
-            panel.StopFlag = True
-            GlobalSettings.UpdateVersionMajor = 1
-            panel.RunProcedure()
-            Assert.True(panel.StopFlag)
-            Assert.Equal(2, GlobalSettings.UpdateVersionMajor)
+        KeepingFaults(
+            Sub()
+                ' Run pressed again while a run goes (its guard raised, the gate at 1) is refused: the
+                ' gate is marked and the running call keeps its guard.
+                panel.StopFlag = True
+                GlobalSettings.UpdateVersionMajor = 1
+                panel.RunProcedure()
+                Assert.True(panel.StopFlag)
+                Assert.Equal(2, GlobalSettings.UpdateVersionMajor)
 
-            ' When that second press came while the run pumped messages before its gate, the run
-            ' finds the gate marked and skips its dispatch; it re-arms the gate, so the next Run goes.
-            panel.StopFlag = False
-            panel.RunProcedure()
-            Assert.Equal(0, GlobalSettings.UpdateVersionMajor)
-            panel.RunProcedure()
-        Finally
-            RemoveHandler System.Windows.Forms.Application.ThreadException, keepFault
-        End Try
+                ' When that second press came while the run pumped messages before its gate, the
+                ' run finds the gate marked and skips its dispatch; it re-arms the gate, so the
+                ' next Run goes.
+                panel.StopFlag = False
+                panel.RunProcedure()
+                Assert.Equal(0, GlobalSettings.UpdateVersionMajor)
+                panel.RunProcedure()
+            End Sub)
         Assert.Contains("31380.0085", GlobalSettings.LastOutputForm.TextControl1.Text)
         GlobalSettings.LastOutputForm.Hide()
         Assert.False(panel.StopFlag)
+    End Sub
+
+    ''' <summary>
+    ''' Runs act with the faults of the program's own handlers kept rather than shown. The report
+    ''' window's Load stops at HelpMenuHandlers.AttachMenuHandlers (a menu name kept in the blank
+    ''' string store); Mono then closes every form unless the application handles the fault, as
+    ''' .NET lets the user go on.
+    ''' </summary>
+    Private Shared Sub KeepingFaults(ByVal act As Action)
+        Dim keepFault As Threading.ThreadExceptionEventHandler = Sub(sender, e) Return
+        AddHandler System.Windows.Forms.Application.ThreadException, keepFault
+        Try
+            act()
+        Finally
+            RemoveHandler System.Windows.Forms.Application.ThreadException, keepFault
+        End Try
     End Sub
 
 End Class
