@@ -119,7 +119,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
 
     Private Sub MoveTabControlsToPanel()
         For Each page As TabPage In Me.MainTabs.TabPages
-            For Each c As Control In page.Controls
+            For Each c As Control In New System.Collections.ArrayList(page.Controls)
                 Me.BlueBorderPanelAlt.Controls.Add(c)
             Next
         Next
