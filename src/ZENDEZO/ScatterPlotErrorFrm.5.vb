@@ -74,8 +74,8 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
                 ' above and then has a prefix joined to the front of each. Both assignments above
                 ' must stay before this check, or the prefix would have nothing to join to.
                 If ScatterPlotIn.ScatterParms.PlotSubType = 31 Then
-                    _notesText = "ScatterPlot (Y) with Error Bars from X Variable" & _notesText
-                    _titleText = "ScatterPlot (X) with Error Bars from X Variable" & _titleText
+                    _notesText = "ScatterPlot (Y) with Error Bars from X Variable" & StringTable.ReadString(78222) & _notesText
+                    _titleText = "ScatterPlot (X) with Error Bars from X Variable" & StringTable.ReadString(78222) & _titleText
                 End If
         End Select
     End Sub
