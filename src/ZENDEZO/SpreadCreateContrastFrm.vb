@@ -258,7 +258,7 @@ Public NotInheritable Class SpreadCreateContrastFrm
             End Select
 
             If settings.Contrast = Enums._ContrastCode.AllPairs Then
-                settings.Measures = New Double(settings.RowCount, settings.RowCount) {}
+                settings.Measures = New Double(settings.RowCount, Math.Max(settings.RowCount, numLevels)) {}
                 tempContrast = New Double(numLevels, numLevels) {}
                 contrastRow = 0
                 ' Each level1 contributes numLevels - level1 rows. With 4 levels that is 3 + 2 + 1
