@@ -60,6 +60,11 @@ Partial Public NotInheritable Class SpreadFillDataFrm
                     TempTextFromListStop = SpecialFunctions.ToDouble2(EleventhComboBox.Text)
                     TempTextFromListStep = SpecialFunctions.ToDouble2(TwelfthComboBox.Text)
 
+                    If TempTextFromListStep = 0 Then
+                        MsgBox("step must not be 0")
+                        Exit Sub
+                    End If
+
                     TempTextFromList = TempTextFromListStart
                     _fillSettings.ListText = ""
                     If TempTextFromListStop > TempTextFromListStart Then
