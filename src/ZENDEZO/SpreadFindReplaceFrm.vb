@@ -326,13 +326,19 @@ Public NotInheritable Class SpreadFindReplaceFrm
                              ByVal StartC As Integer)
         If (GrdFrm._activeViewKind = AppEnums.ActiveTarget.Disabled) Then Return
         Call GetRowCol(match, StartR, StartC)
+        If match AndAlso Not IsMatchHere(StartC) Then match = False
         If match Then
             ' The substitution uses CompareMethod.Text, so every occurrence is replaced whatever
             ' its case.
             Dim FindStr As String = CStr(ProcDataHelpers.GetCellValue(My_SheetView, StartR, StartC))
             ' replace the find string in the cell text
-            FindStr = Replace(FindStr, GrdFrm._outputProcessor.FindStr, GrdFrm._outputProcessor.Replace, 1, _
-                -1, CompareMethod.Text)
+            ' a blank find string replaces the whole cell
+            If (GrdFrm._outputProcessor.FindStr = "") Then
+                FindStr = GrdFrm._outputProcessor.Replace
+            Else
+                FindStr = Replace(FindStr, GrdFrm._outputProcessor.FindStr, GrdFrm._outputProcessor.Replace, 1, _
+                    -1, CompareMethod.Text)
+            End If
 
             Dim ReplacetxtObj As CellValueUndoAction = New CellValueUndoAction(StartR, StartC, FindStr)
             Dim bRes As Boolean = Me.My_fp.UndoManager.PerformUndoAction(ReplacetxtObj)
