@@ -225,8 +225,8 @@ Partial Public NotInheritable Class SpreadPageSetupFrm
         Else
             TextBox2.Text = ""
             TextBox2.Enabled = False
-            ' For a preset, the stored text is the name returned by TranslateHeaderFootertoCB.
-            _headerText = CB_Header
+            ' For a preset, the stored header text is kept as it is.
+            _headerText = pi.Header
         End If
         PaperSizeCombo.SelectedItem = CB_Header
 
@@ -243,7 +243,7 @@ Partial Public NotInheritable Class SpreadPageSetupFrm
         Else
             TextBox1.Text = ""
             TextBox1.Enabled = False
-            _footerText = CB_Footer
+            _footerText = pi.Footer
         End If
         OrientationCombo.SelectedItem = CB_Footer
 
