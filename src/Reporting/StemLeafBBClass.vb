@@ -112,10 +112,9 @@ Namespace Reporting
             For J = 2 To NumFactors
                 For K = 1 To cellCount
                     WritePlot()
-                    ' As in StemLeafClass: without break variables a page break follows every
-                    ' variable but the last; with them, only a cell below the last of a variable
-                    ' below the last.
-                    If J < NumFactors And (VariableSet.NumVars = 0 Or K < cellCount) Then
+                    ' As in StemLeafClass: a page break follows every cell but the last cell of
+                    ' the last variable.
+                    If J < NumFactors Or K < cellCount Then
                         GlobalSettings.CurrentSheetFormat.ActiveFlag = -1
                         Call AutoReportModule.HandlePageBreak(ChartOptions)
                         GlobalSettings.CurrentSheetFormat.Anchored = 0

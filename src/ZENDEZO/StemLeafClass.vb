@@ -188,9 +188,9 @@ Partial Public NotInheritable Class StemLeafClass
             For J = 1 To NumFactors
                 For K = 1 To VariableSet.NumBreaks
                     GetTheFactors()
-                    ' A break is inserted only when both J and K are below their limits, so none
-                    ' follows any group of the last factor.
-                    If J < NumFactors And K < VariableSet.NumBreaks Then
+                    ' A break is inserted after every group except the last group of the last
+                    ' factor.
+                    If J < NumFactors Or K < VariableSet.NumBreaks Then
                         GlobalSettings.CurrentSheetFormat.ActiveFlag = -1
                         Call AutoReportModule.HandlePageBreak(ChartOptions)
                         GlobalSettings.CurrentSheetFormat.Anchored = 0
