@@ -31,6 +31,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         Dim index As Integer
 
         index = GetCheckedListBox45().SelectedIndex
+        If index < 0 Then Exit Sub
         isChecked = GetCheckedListBox45().GetItemChecked(index)
 
         ' The map is read at list position + 1 and gives the VLab index; a result outside
@@ -93,6 +94,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         Dim index As Integer
 
         index = GetCheckedListBox44().SelectedIndex
+        If index < 0 Then Exit Sub
         isChecked = GetCheckedListBox44().GetItemChecked(index)
 
         ' Same mapping as for vertical labels; an SLab index outside 1..NumSLab loads nothing.
@@ -163,6 +165,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         Dim symbolIndex As Integer
         ' List positions are 0-based and Ref is 1-based, so list position 0 maps to Ref(1).
         symbolIndex = GetCheckedListBox47().SelectedIndex + 1
+        If symbolIndex < 1 Then Exit Sub
 
         With SurfacePlot.ExtraSymbols.Ref(symbolIndex)
             If .Active = 0 Then
