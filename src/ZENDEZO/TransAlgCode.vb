@@ -268,16 +268,16 @@ Public NotInheritable Class TransAlgCode
                         End Select
                         Select Case TransCalRowKind
                             Case 6
-                                ' Every demand row writes into row 0, while D keeps adding its
-                                ' cells. Missing cells count as zero demand.
+                                ' Every demand row adds its cells into row 0, while D keeps adding
+                                ' its cells. Missing cells count as zero demand.
                                 DemandRow = 1
                                 For j = 1 To TansCalMatSize
                                     If Not TransCalValueTypes(j).IsMissing Then
-                                        TransCalSData(0, j) = CDbl(TransCalxV(TransCalValueTypes(j).VarNo))
+                                        TransCalSData(0, j) = TransCalSData(0, j) + CDbl(TransCalxV(TransCalValueTypes(j).VarNo))
 
-                                        D = D + TransCalSData(0, j)
+                                        D = D + CDbl(TransCalxV(TransCalValueTypes(j).VarNo))
                                     Else
-                                        TransCalSData(0, j) = 0.0
+                                        TransCalSData(0, j) = TransCalSData(0, j) + 0.0
 
                                     End If
 
