@@ -208,6 +208,7 @@ Partial Public NotInheritable Class TransformEditFrm
                         ShowNameInTextBox()
                     End If
                 End If
+                mNameNameLabelFrm.Dispose()
 
             Case (CType(Button_AddNaN, Button)).Name
                 IsValidated = True

@@ -245,6 +245,7 @@ VarFound:
         LoadInitialData()
       End If
     End If
+    NewName.Dispose()
 
   End Sub
 
