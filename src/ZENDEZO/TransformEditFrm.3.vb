@@ -161,7 +161,7 @@ Function ParseOnIfThenSeparator(ByVal S As String, ByRef Ary() As String) As Int
             TKN += StringTable.ReadString(388185)
         ElseIf C = Values.PrimaryText Then
 
-            If InParse Or InOutput Then
+            If InParse Or InOutput Or NEsters > 0 Then
                 TKN += C
 
             Else
