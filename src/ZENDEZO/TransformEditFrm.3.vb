@@ -14,9 +14,11 @@ Partial Public Class TransformEditFrm
             ' The sender's menu item is matched by its Name. Any exception from the box or the
             ' clipboard is swallowed, and the command simply ends.
             Select Case CType(sender, ToolStripMenuItem).Name
-                Case UndoMenuItem.Name
-                    If DescriptionBox.CanUndo Then DescriptionBox.Undo()
+                ' RedoMenuItem is the item shown as Undo (first in the menu, Ctrl+Z), and
+                ' UndoMenuItem the one shown as Redo (Ctrl+Y).
                 Case RedoMenuItem.Name
+                    If DescriptionBox.CanUndo Then DescriptionBox.Undo()
+                Case UndoMenuItem.Name
                     If DescriptionBox.CanRedo Then DescriptionBox.Redo()
                 Case CutMenuItem.Name
                     If DescriptionBox.SelectedText <> "" Then DescriptionBox.Cut()

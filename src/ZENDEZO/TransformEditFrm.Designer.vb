@@ -645,14 +645,14 @@ Partial Class TransformEditFrm
         'RedoMenuItem
         '
         Me.RedoMenuItem.Name = "UndoToolStripMenuItem"
-        Me.RedoMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Y), System.Windows.Forms.Keys)
+        Me.RedoMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Z), System.Windows.Forms.Keys)
         Me.RedoMenuItem.Size = New System.Drawing.Size(192, 24)
         Me.RedoMenuItem.Text = "Undo"
         '
         'UndoMenuItem
         '
         Me.UndoMenuItem.Name = "RedoToolStripMenuItem"
-        Me.UndoMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Z), System.Windows.Forms.Keys)
+        Me.UndoMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Y), System.Windows.Forms.Keys)
         Me.UndoMenuItem.Size = New System.Drawing.Size(192, 24)
         Me.UndoMenuItem.Text = "Redo"
         '
