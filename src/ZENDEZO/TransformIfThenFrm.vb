@@ -722,7 +722,7 @@ VarFound:
 
     NewVarInfo.Transform = NewCriteria
 
-    If Trim(NewVarInfo.Transform) <> mvi.Transform Then
+    If Trim(NewVarInfo.Transform) <> If(Microsoft.VisualBasic.Left(mvi.Transform, 1) = StringTable.ReadString(201028), Microsoft.VisualBasic.Mid(mvi.Transform, 2), mvi.Transform) Then
       OKED = True
     End If
 
