@@ -38,7 +38,7 @@ Partial Public NotInheritable Class ValueLabelFrm
     ''' </summary>
     Private Sub MoveTabControlsToPanel()
         For Each page As System.Windows.Forms.TabPage In MainTabControl.TabPages
-            For Each ctl As System.Windows.Forms.Control In page.Controls
+            For Each ctl As System.Windows.Forms.Control In New System.Collections.ArrayList(page.Controls)
                 ctl.Visible = False
                 HeaderPanel.Controls.Add(ctl)
             Next
