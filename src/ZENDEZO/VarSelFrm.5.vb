@@ -303,7 +303,7 @@ Partial Public NotInheritable Class VarSelFrm
 			If Microsoft.VisualBasic.Strings.Right(UCase(VarName), 4) = StringTable.ReadString(385320) Then
 				If File.Exists(VarName) Then
 					ProcDataHelpers.ImportSheetVars(InType, VarName, InData)
-					If InData Then LoadVarFile = 0
+					If InData Then Return 0
 					' The upper bound is used as the count, and slot 0 of both output arrays is
 					' left unset. The bad-extension and missing-file paths fall through and return
 					' 0.
