@@ -143,7 +143,7 @@ Partial Public NotInheritable Class VarSelFrm
                             End With
                         Else
                             With SelectionListBox
-                                If B > 0 Then
+                                If B >= 1 And B <= ColumnTotal Then
                                     LastDisplayedItem = ItemKeys(B)
                                     .SelectedItems.Add(LastDisplayedItem)
                                 Else
