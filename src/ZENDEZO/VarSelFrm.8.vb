@@ -20,8 +20,8 @@ Partial Public NotInheritable Class VarSelFrm
                         OK = False
                     End If
                 End If
-                .Dispose()
             End If
+            .Dispose()
         End With
         Return OK
     End Function
@@ -47,8 +47,8 @@ Partial Public NotInheritable Class VarSelFrm
                         OK = False
                     End If
                 End If
-                .Dispose()
             End If
+            .Dispose()
         End With
         ' Only OK or Cancel is ever returned.
         If OK Then Return DialogResult.OK Else Return DialogResult.Cancel
@@ -71,8 +71,8 @@ Partial Public NotInheritable Class VarSelFrm
                         OK = False
                     End If
                 End If
-                .Dispose()
             End If
+            .Dispose()
         End With
         If OK Then Return DialogResult.OK Else Return DialogResult.Cancel
     End Function
