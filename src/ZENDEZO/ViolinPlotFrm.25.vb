@@ -92,7 +92,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
             target.Enabled = True
             flag = 1
         Else
-            target.Enabled = True
+            target.Enabled = False
             flag = 0
         End If
 
