@@ -169,7 +169,7 @@ Partial Public NotInheritable Class ZIPcode
         End If
 
         Call ModelBuilder.BuildLabels(r.Mdl(0).NoInt, r.Mdl(0).YPos, r.Mdl(0).NumNXVars, r.Mdl(0))
-        For i = 0 To r.Mdl(0).NumXs
+        For i = 1 To r.Mdl(0).NumXs
             r.Mdl(0).df(i).Label = StringTable.ReadString(1413597) & r.Mdl(0).df(i).Label
         Next i
         Call ModelBuilder.BuildLabels(r.Mdl(1).NoInt, r.Mdl(1).YPos, r.Mdl(1).NumNXVars, r.Mdl(1))
