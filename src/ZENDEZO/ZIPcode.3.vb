@@ -162,7 +162,7 @@ Partial Public NotInheritable Class ZIPcode
                Eta1 = Exp(Dpois)
             Else
                EinvU = 0.0
-               Eta1 = 1.0
+               Eta1 = 1.0E+300
             End If
             EinvT = Eta1 * Tv
             DA1 = EinvT + 1.0#
@@ -255,7 +255,7 @@ Partial Public NotInheritable Class ZIPcode
                For k = 1 To CInt(Yobs)
                   G2 = G2 + Log(CDbl(k))
                Next k
-               SumZlogZ = SumZlogZ + ThetaObsSave(ObsNum).Target * Yobs * Zv - Dpois - G2
+               SumZlogZ = SumZlogZ + ThetaObsSave(ObsNum).Target * (Yobs * Zv - Dpois - G2)
 
                'Add the contribution from each row to the gradient and Hessian matrix for the non-zeroes
                '  It is the first NumVarsZ rows/columns of the Gradient and Hessian Matrices
