@@ -426,7 +426,7 @@ Partial Public NotInheritable Class SurviveFrm
                     'calculate M2
                     Dim M2 As Double = _survivalMode.MixedSurvival1 * _survivalMode.MedianRatio21
 
-                    If _survivalMode.MedianRatio21 > 0 And _survivalMode.MixedSurvival1 > 0 And M2 > 0 And M2 < 1 Then
+                    If _survivalMode.MedianRatio21 > 0 And _survivalMode.MixedSurvival1 > 0 And M2 > 0 And M2 < 1 And _survivalMode.Time0 > 0 Then
 
                         _survivalMode.MixedSurvival2 = _survivalMode.MixedSurvival1 * _survivalMode.MedianRatio21
                         _survivalMode.Survival2 = 1 - _survivalMode.MixedSurvival2
@@ -452,7 +452,7 @@ Partial Public NotInheritable Class SurviveFrm
                     'Calculate M1
                     Dim M1 As Double = _survivalMode.MixedSurvival2 * _survivalMode.MedianRatio12
 
-                    If _survivalMode.MedianRatio12 > 0 And _survivalMode.MixedSurvival2 > 0 And M1 > 0 And M1 < 1 Then
+                    If _survivalMode.MedianRatio12 > 0 And _survivalMode.MixedSurvival2 > 0 And M1 > 0 And M1 < 1 And _survivalMode.Time0 > 0 Then
 
                         _survivalMode.MixedSurvival1 = _survivalMode.MixedSurvival2 * _survivalMode.MedianRatio12
                         _survivalMode.Survival1 = 1 - _survivalMode.MixedSurvival1
@@ -526,6 +526,7 @@ Partial Public NotInheritable Class SurviveFrm
 
                     _textBoxes(0).Text = _survivalMode.HazardRate1
                     _textBoxes(1).Text = _survivalMode.Survival1
+                    _textBoxes(11).Text = _survivalMode.MixedSurvival1
                     _textBoxes(7).Text = _survivalMode.HazardRatio12
                     _textBoxes(8).Text = _survivalMode.HazardRatio21
                     _textBoxes(9).Text = _survivalMode.MedianRatio12
@@ -584,6 +585,7 @@ Partial Public NotInheritable Class SurviveFrm
                     _textBoxes(0).Text = _survivalMode.HazardRate1
                     _textBoxes(2).Text = _survivalMode.MedianSurvivalTime1
                     _textBoxes(1).Text = _survivalMode.Survival1
+                    _textBoxes(11).Text = _survivalMode.MixedSurvival1
                     _textBoxes(8).Text = _survivalMode.HazardRatio21
                     _textBoxes(9).Text = _survivalMode.MedianRatio12
                     _textBoxes(10).Text = _survivalMode.MedianRatio21
