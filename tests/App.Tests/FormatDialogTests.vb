@@ -78,6 +78,34 @@ Public Class FormatDialogTests
     End Sub
 
     ''' <summary>
+    ''' In the same dialog, a symbol picked from the third group's button window (SplitButton132,
+    ''' _splitButtons(2)) goes to group 2, which the click handlers read from the button's name.
+    ''' </summary>
+    <Fact>
+    Public Sub SymbolPickedOnAGroupsButtonGoesToThatGroup()
+        StartSymbolTables()
+        Dim groups As LegendStructures.SymbolGroupsStructure
+        ReDim groups.Group(GlobalSettings.DefaultEndIndex)
+        For g As Integer = 0 To GlobalSettings.DefaultEndIndex
+            AxisHelper.ConfigureSymbol(groups.Group(g), ZENDEZO.Enums._SymbolShapes.TriangleUp, System.Drawing.Color.Red)
+        Next
+        Dim fills As LegendStructures.FillGroupsStructure
+        ProcedureRun.WithDialog(Of ZENDEZO.SymbolFormatFrm)(
+            Sub() AxisHelper.ShowSymbolFormatDialog("", groups, False, "", CType(0, ZENDEZO.Enums._SourceType), fills, ZENDEZO.Enums._FormType.SurfacePlot3DFrm, True),
+            Sub(format)
+                format.SplitButton132.ShowWindow()
+                format.SplitButton132.DDWT.Controls.OfType(Of System.Windows.Forms.Button)().First(Function(b) Equals(b.Tag, 22)).PerformClick()
+                format.Btn_OK.PerformClick()
+            End Sub,
+            Function(format) Not format.Timer.Enabled)
+
+        Dim picked As LegendStructures.SymbolStructure = GlobalSettings.PreviewPrintOptions.SymbolTemplates(22)
+        Assert.NotEqual(CInt(ZENDEZO.Enums._SymbolShapes.TriangleUp), picked.Shape.Value)
+        Assert.Equal(picked.Shape.Value, groups.Group(2).Shape.Value)
+        Assert.Equal(CInt(ZENDEZO.Enums._SymbolShapes.TriangleUp), groups.Group(1).Shape.Value)
+    End Sub
+
+    ''' <summary>
     ''' The 3D surface plot's title layout button opens the 3D text layout dialog the way the plot
     ''' opens it (AxisHelper.EditLayout3D); the user sets the left margin to 7 and presses OK, and the
     ''' title keeps that margin.
