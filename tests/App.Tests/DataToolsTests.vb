@@ -107,6 +107,38 @@ Public Class DataToolsTests
     End Sub
 
     ''' <summary>
+    ''' Data > Create Contrasts (ExecuteEditCommand 22) with all pairs on a variable of two levels
+    ''' makes the one pair's column: its two levels get two different codes. The result variable
+    ''' holds values, so the overwrite question comes up and is answered Yes.
+    ''' </summary>
+    <Fact>
+    Public Sub ContrastDialogCodesTheOnePairOfATwoLevelVariable()
+        Dim grd As ZENDEZO.GrdFrm = ProcedureRun.NewDataFile()
+        For r As Integer = 0 To 3
+            grd.Sheet.SetValue(r, 0, If(r Mod 2 = 0, 1.0, 2.0))
+            grd.Sheet.SetValue(r, 2, 0.0)
+        Next
+        grd.ExecuteEditCommand(22)
+        Dim dialog As ZENDEZO.SpreadCreateContrastFrm = AppHost.Forms.GetSpreadCreateContrastForm()
+        Try
+            dialog.DropDownBox_ContrastType.SelectedIndex = ZENDEZO.Enums._ContrastCode.AllPairs
+            dialog.TextBox_DataColumn.Text = "1"
+            dialog.TextBox_FirstResultVar.Text = "3"
+            dialog.CheckBox_RenameColumns.Checked = False
+            dialog.CheckBox_WriteNotes.Checked = False
+            Assert.True(ProcedureRun.AnswerFirstButton(Sub() dialog.Btn_Apply.PerformClick()))
+        Finally
+            dialog.Close()
+        End Try
+
+        Dim codes As Double() = Column(grd, 2, 4)
+        Assert.Equal(codes(0), codes(2))
+        Assert.Equal(codes(1), codes(3))
+        Assert.NotEqual(codes(0), codes(1))
+        grd.Sheet.ClearRange(0, 0, grd.Sheet.RowCount, grd.Sheet.ColumnCount, True)
+    End Sub
+
+    ''' <summary>
     ''' The survival parameter calculator (SurviveFrm, as RangeSolver.OpenPanel shows it): its load
     ''' fills the study tab with the defaults and hooks the boxes, so a hazard rate of 0.5 gives the
     ''' median survival ln 2 / 0.5; the tab's reset button puts the defaults back.
