@@ -182,6 +182,38 @@ Public Class DataDialogsTests
     End Sub
 
     ''' <summary>
+    ''' Data > Transformations > Edit on X1, which has a transform (GrdFrm.EditTransform opens the
+    ''' transform editor): the user types X1*2+1 in the formula box; the formula menu's Undo item,
+    ''' the one on Ctrl+Z, takes it back, and its Redo item, on Ctrl+Y, puts it back.
+    ''' </summary>
+    <Fact>
+    Public Sub TransformEditorsUndoItemOnCtrlZTakesBackTheTypingAndRedoPutsItBack()
+        Dim grd As ZENDEZO.GrdFrm = ProcedureRun.NewDataFile()
+        grd.PreviewSheet.SetValue(6, 0, "X1*2")
+        Dim undoText, undone, redone As String
+        ProcedureRun.WithDialog(Of ZENDEZO.TransformEditFrm)(
+            Sub() grd.EditTransform(1, 0),
+            Sub(dialog)
+                Dim items = dialog.FormulaMenu.Items.OfType(Of System.Windows.Forms.ToolStripMenuItem)()
+                Dim undoItem = items.First(Function(i) i.ShortcutKeys = (System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Z))
+                Dim redoItem = items.First(Function(i) i.ShortcutKeys = (System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Y))
+                undoText = undoItem.Text
+                dialog.DescriptionBox.Select(dialog.DescriptionBox.TextLength, 0)
+                dialog.DescriptionBox.SelectedText = "X1*2+1"
+                undoItem.PerformClick()
+                undone = dialog.DescriptionBox.Text
+                redoItem.PerformClick()
+                redone = dialog.DescriptionBox.Text
+                dialog.Close()
+            End Sub)
+        grd.PreviewSheet.SetValue(6, 0, Nothing)
+
+        Assert.Equal("Undo", undoText)
+        Assert.Equal("", undone)
+        Assert.Equal("X1*2+1", redone)
+    End Sub
+
+    ''' <summary>
     ''' Types text into a cell through the grid's editor and leaves the cell with Enter; the grid
     ''' takes the focus back from the closed editor.
     ''' </summary>
