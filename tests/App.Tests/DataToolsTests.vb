@@ -159,6 +159,46 @@ Public Class DataToolsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Group 1's event proportion by Time0 follows an edit of its median survival time or of the
+    ''' hazard ratio (from the defaults: hazards ln 2, Time0 1).
+    ''' </summary>
+    <Fact>
+    Public Sub SurvivalCalculatorShowsGroupOneEventProportionAfterMedianOrRatioEdits()
+        ProcedureRun.NewDataFile()
+        Dim calculator As ZENDEZO.SurviveFrm = AppHost.Forms.GetSurviveForm()
+        ChartHelpers.ShowAndRestoreForm(calculator)
+        Try
+            ' Median 2 gives hazard ln 2 / 2, so 1 - 2^-0.5 have the event by Time0.
+            calculator.NcTextBoxTwelve.Text = "2"
+            Assert.Equal(1 - 2 ^ -0.5, CDbl(calculator.NcTextBoxTen.Text), 12)
+            ' Hazard ratio 2 against group 2's ln 2 gives hazard 2 ln 2: 1 - 0.25 by Time0.
+            calculator.NcTextBoxTwo.Text = "2"
+            Assert.Equal(0.75, CDbl(calculator.NcTextBoxTen.Text), 12)
+        Finally
+            calculator.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' With Time0 at 0, a median-ratio edit changes no group 2 value, as every other edit that needs
+    ''' Time0 does.
+    ''' </summary>
+    <Fact>
+    Public Sub SurvivalCalculatorIgnoresAMedianRatioEditWhileTimeZeroIsZero()
+        ProcedureRun.NewDataFile()
+        Dim calculator As ZENDEZO.SurviveFrm = AppHost.Forms.GetSurviveForm()
+        ChartHelpers.ShowAndRestoreForm(calculator)
+        Try
+            calculator.NcTextBoxOne.Text = "0"
+            calculator.NcTextBoxThree.Text = "1.5"
+            Assert.Equal(CStr(0.693147180559945), calculator.NcTextBoxNine.Text)
+            Assert.Equal("1", calculator.NcTextBoxThirteen.Text)
+        Finally
+            calculator.Close()
+        End Try
+    End Sub
+
     ''' <summary>Data > Fill: the user sets the dialog's choices from row 1, presses OK, then Cancel.</summary>
     Private Shared Function RunFill(ByVal grd As ZENDEZO.GrdFrm, ByVal choose As Action(Of ZENDEZO.SpreadFillDataFrm)) As ZENDEZO.SpreadFillDataFrm
         Dim dialog As ZENDEZO.SpreadFillDataFrm = AppHost.Forms.GetSpreadFillDataForm()
