@@ -145,18 +145,14 @@ Public Class DataToolsTests
     ''' </summary>
     <Fact>
     Public Sub SurvivalCalculatorRecalculatesAndResetsItsDefaults()
-        ProcedureRun.NewDataFile()
-        Dim calculator As ZENDEZO.SurviveFrm = AppHost.Forms.GetSurviveForm()
-        ChartHelpers.ShowAndRestoreForm(calculator)
-        Try
-            calculator.NcTextBoxEight.Text = "0.5"
-            Assert.Equal(Math.Log(2) / 0.5, CDbl(calculator.NcTextBoxTwelve.Text), 12)
-            calculator.ButtonStudyResetStartTime.PerformClick()
-            Assert.Equal(CStr(0.693147180559945), calculator.NcTextBoxEight.Text)
-            Assert.Equal("1", calculator.NcTextBoxTwelve.Text)
-        Finally
-            calculator.Close()
-        End Try
+        WithSurvivalCalculator(
+            Sub(calculator)
+                calculator.NcTextBoxEight.Text = "0.5"
+                Assert.Equal(Math.Log(2) / 0.5, CDbl(calculator.NcTextBoxTwelve.Text), 12)
+                calculator.ButtonStudyResetStartTime.PerformClick()
+                Assert.Equal(CStr(0.693147180559945), calculator.NcTextBoxEight.Text)
+                Assert.Equal("1", calculator.NcTextBoxTwelve.Text)
+            End Sub)
     End Sub
 
     ''' <summary>
@@ -165,19 +161,15 @@ Public Class DataToolsTests
     ''' </summary>
     <Fact>
     Public Sub SurvivalCalculatorShowsGroupOneEventProportionAfterMedianOrRatioEdits()
-        ProcedureRun.NewDataFile()
-        Dim calculator As ZENDEZO.SurviveFrm = AppHost.Forms.GetSurviveForm()
-        ChartHelpers.ShowAndRestoreForm(calculator)
-        Try
-            ' Median 2 gives hazard ln 2 / 2, so 1 - 2^-0.5 have the event by Time0.
-            calculator.NcTextBoxTwelve.Text = "2"
-            Assert.Equal(1 - 2 ^ -0.5, CDbl(calculator.NcTextBoxTen.Text), 12)
-            ' Hazard ratio 2 against group 2's ln 2 gives hazard 2 ln 2: 1 - 0.25 by Time0.
-            calculator.NcTextBoxTwo.Text = "2"
-            Assert.Equal(0.75, CDbl(calculator.NcTextBoxTen.Text), 12)
-        Finally
-            calculator.Close()
-        End Try
+        WithSurvivalCalculator(
+            Sub(calculator)
+                ' Median 2 gives hazard ln 2 / 2, so 1 - 2^-0.5 have the event by Time0.
+                calculator.NcTextBoxTwelve.Text = "2"
+                Assert.Equal(1 - 2 ^ -0.5, CDbl(calculator.NcTextBoxTen.Text), 12)
+                ' Hazard ratio 2 against group 2's ln 2 gives hazard 2 ln 2: 1 - 0.25 by Time0.
+                calculator.NcTextBoxTwo.Text = "2"
+                Assert.Equal(0.75, CDbl(calculator.NcTextBoxTen.Text), 12)
+            End Sub)
     End Sub
 
     ''' <summary>
@@ -186,14 +178,22 @@ Public Class DataToolsTests
     ''' </summary>
     <Fact>
     Public Sub SurvivalCalculatorIgnoresAMedianRatioEditWhileTimeZeroIsZero()
+        WithSurvivalCalculator(
+            Sub(calculator)
+                calculator.NcTextBoxOne.Text = "0"
+                calculator.NcTextBoxThree.Text = "1.5"
+                Assert.Equal(CStr(0.693147180559945), calculator.NcTextBoxNine.Text)
+                Assert.Equal("1", calculator.NcTextBoxThirteen.Text)
+            End Sub)
+    End Sub
+
+    ''' <summary>Opens the calculator as RangeSolver.OpenPanel shows it, lets the user work in it, and closes it.</summary>
+    Private Shared Sub WithSurvivalCalculator(ByVal work As Action(Of ZENDEZO.SurviveFrm))
         ProcedureRun.NewDataFile()
         Dim calculator As ZENDEZO.SurviveFrm = AppHost.Forms.GetSurviveForm()
         ChartHelpers.ShowAndRestoreForm(calculator)
         Try
-            calculator.NcTextBoxOne.Text = "0"
-            calculator.NcTextBoxThree.Text = "1.5"
-            Assert.Equal(CStr(0.693147180559945), calculator.NcTextBoxNine.Text)
-            Assert.Equal("1", calculator.NcTextBoxThirteen.Text)
+            work(calculator)
         Finally
             calculator.Close()
         End Try

@@ -47,16 +47,8 @@ Public Class FormatDialogTests
     ''' </summary>
     <Fact>
     Public Sub ChangeAllGivesEveryGroupOnlyTheTickedProperty()
-        StartSymbolTables()
         Dim last As Integer = GlobalSettings.DefaultStartIndex
-        Dim groups As LegendStructures.SymbolGroupsStructure
-        ReDim groups.Group(GlobalSettings.DefaultEndIndex)
-        For g As Integer = 0 To GlobalSettings.DefaultEndIndex
-            AxisHelper.ConfigureSymbol(groups.Group(g), ZENDEZO.Enums._SymbolShapes.Circle, System.Drawing.Color.Red)
-        Next
-        Dim fills As LegendStructures.FillGroupsStructure
-        ProcedureRun.WithDialog(Of ZENDEZO.SymbolFormatFrm)(
-            Sub() AxisHelper.ShowSymbolFormatDialog("", groups, False, "", CType(0, ZENDEZO.Enums._SourceType), fills, ZENDEZO.Enums._FormType.SurfacePlot3DFrm, True),
+        Dim groups As LegendStructures.SymbolGroupsStructure = EditSymbolGroups(ZENDEZO.Enums._SymbolShapes.Circle,
             Sub(format)
                 ProcedureRun.WithDialog(Of ZENDEZO.Symbol3DFrm)(
                     Sub() format.Btn_ChangeAll.PerformClick(),
@@ -67,8 +59,7 @@ Public Class FormatDialogTests
                         dialog.Button1.PerformClick()
                     End Sub)
                 format.Btn_OK.PerformClick()
-            End Sub,
-            Function(format) Not format.Timer.Enabled)
+            End Sub)
 
         For Each g As Integer In {1, 50, last}
             Assert.Equal(150.0F, groups.Group(g).PcntSize)
@@ -83,21 +74,12 @@ Public Class FormatDialogTests
     ''' </summary>
     <Fact>
     Public Sub SymbolPickedOnAGroupsButtonGoesToThatGroup()
-        StartSymbolTables()
-        Dim groups As LegendStructures.SymbolGroupsStructure
-        ReDim groups.Group(GlobalSettings.DefaultEndIndex)
-        For g As Integer = 0 To GlobalSettings.DefaultEndIndex
-            AxisHelper.ConfigureSymbol(groups.Group(g), ZENDEZO.Enums._SymbolShapes.TriangleUp, System.Drawing.Color.Red)
-        Next
-        Dim fills As LegendStructures.FillGroupsStructure
-        ProcedureRun.WithDialog(Of ZENDEZO.SymbolFormatFrm)(
-            Sub() AxisHelper.ShowSymbolFormatDialog("", groups, False, "", CType(0, ZENDEZO.Enums._SourceType), fills, ZENDEZO.Enums._FormType.SurfacePlot3DFrm, True),
+        Dim groups As LegendStructures.SymbolGroupsStructure = EditSymbolGroups(ZENDEZO.Enums._SymbolShapes.TriangleUp,
             Sub(format)
                 format.SplitButton132.ShowWindow()
                 format.SplitButton132.DDWT.Controls.OfType(Of System.Windows.Forms.Button)().First(Function(b) Equals(b.Tag, 22)).PerformClick()
                 format.Btn_OK.PerformClick()
-            End Sub,
-            Function(format) Not format.Timer.Enabled)
+            End Sub)
 
         Dim picked As LegendStructures.SymbolStructure = GlobalSettings.PreviewPrintOptions.SymbolTemplates(22)
         Assert.NotEqual(CInt(ZENDEZO.Enums._SymbolShapes.TriangleUp), picked.Shape.Value)
@@ -124,6 +106,25 @@ Public Class FormatDialogTests
 
         Assert.Equal(7, title.MarginAbove(0))
     End Sub
+
+    ''' <summary>
+    ''' Opens the 3D plots' symbol format dialog as AxisHelper.ShowSymbolFormatDialog does, on groups that
+    ''' all start as the given shape in red, lets the user work in it, and gives back the groups.
+    ''' </summary>
+    Private Shared Function EditSymbolGroups(ByVal shape As ZENDEZO.Enums._SymbolShapes, ByVal work As Action(Of ZENDEZO.SymbolFormatFrm)) As LegendStructures.SymbolGroupsStructure
+        StartSymbolTables()
+        Dim groups As LegendStructures.SymbolGroupsStructure
+        ReDim groups.Group(GlobalSettings.DefaultEndIndex)
+        For g As Integer = 0 To GlobalSettings.DefaultEndIndex
+            AxisHelper.ConfigureSymbol(groups.Group(g), shape, System.Drawing.Color.Red)
+        Next
+        Dim fills As LegendStructures.FillGroupsStructure
+        ProcedureRun.WithDialog(Of ZENDEZO.SymbolFormatFrm)(
+            Sub() AxisHelper.ShowSymbolFormatDialog("", groups, False, "", CType(0, ZENDEZO.Enums._SourceType), fills, ZENDEZO.Enums._FormType.SurfacePlot3DFrm, True),
+            work,
+            Function(format) Not format.Timer.Enabled)
+        Return groups
+    End Function
 
     ''' <summary>
     ''' The start's settings of symbols, colours and fills (RunStartup, behind LoadSpreadSkins), with
