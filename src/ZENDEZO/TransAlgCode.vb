@@ -276,9 +276,6 @@ Public NotInheritable Class TransAlgCode
                                         TransCalSData(0, j) = TransCalSData(0, j) + CDbl(TransCalxV(TransCalValueTypes(j).VarNo))
 
                                         D = D + CDbl(TransCalxV(TransCalValueTypes(j).VarNo))
-                                    Else
-                                        TransCalSData(0, j) = TransCalSData(0, j) + 0.0
-
                                     End If
 
                                 Next
