@@ -27,6 +27,8 @@ Namespace ZENDEZO
 			_choiceFlags.MaxAllowed = 200
 			' With MaxAllowed of 200, Hypo holds indices 0 to 200.
 			ReDim _choiceFlags.Hypo(_choiceFlags.MaxAllowed)
+			' Both exit paths restore these two globals, so they must be saved before summary
+			' input zeroes them.
 			_sectionCount = GlobalSettings.ValueFontSize
 			_rowCount = GlobalSettings.RightMarginValue
 			' Errors raised before this line reach the caller instead of the handler below.
@@ -49,10 +51,6 @@ Namespace ZENDEZO
 			_crossTab.InputType = CInt(_panelObjects(108).V(0))
 			_hideTitle = CInt(_panelObjects(88).V(0))
 			If _hideTitle Then _selectedName = ""
-			' Both exit paths restore these two globals, so they must be saved before summary
-			' input zeroes them.
-			_sectionCount = GlobalSettings.ValueFontSize
-			_rowCount = GlobalSettings.RightMarginValue
 			Call InitializeTable()
 			Select Case _crossTab.InputType
 				Case 0, 1

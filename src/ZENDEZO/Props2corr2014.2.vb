@@ -61,11 +61,8 @@ Partial Public NotInheritable Class Props2corr2014
 
             Case 0
 
-                ' Case 0 saves these two settings and then zeroes them. They are written back
-                ' after the settings report, and also on the Finished and ErrorHandler paths.
-                _pageWidth = GlobalSettings.ValueFontSize
-                _pageHeight = GlobalSettings.RightMarginValue
-
+                ' Case 0 zeroes the two settings saved above. They are written back after the
+                ' settings report, and also on the Finished and ErrorHandler paths.
                 GlobalSettings.ValueFontSize = 0
                 GlobalSettings.RightMarginValue = 0
 
@@ -104,9 +101,6 @@ Partial Public NotInheritable Class Props2corr2014
                 If _crossTab.ErrorFlag Then GoTo Finished
 
             Case Else
-
-                _pageWidth = GlobalSettings.ValueFontSize
-                _pageHeight = GlobalSettings.RightMarginValue
 
                 With _crossTab.BreakParams(1)
                     .Freq.VarNo = SpecParser.ParseSingleIndex(0, _panelObjects(442).V(0))
