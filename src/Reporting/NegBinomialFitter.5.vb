@@ -34,27 +34,23 @@ Partial Friend NotInheritable Class NegBinomialFitter
 				MatrixRoutines.SumIndexedQuadratic(n.NumActiveXs, n.IXD, .Xe, n.HessInv, _standardError)
 
 				Dim StdError As Double
+				Dim LLimit As Double
+				Dim ULimit As Double
 				If .Mu > 0 Then
 					' The root of the quadratic form is multiplied by the prediction to put the
 					' error on the count scale. Abs keeps Sqrt defined if the form comes out
 					' slightly negative.
 					StdError = .Mu * System.Math.Sqrt(System.Math.Abs(_standardError))   'Standard errors
-				Else
-					' -1.7E+308 marks an undefined standard error when the prediction is not
-					' positive.
-					StdError = -1.7E+308
-				End If
-				_rowValues(4) = ListSamples.FormatScaledValue(_zeroValue, StdError, _formatStrings(9))
-
-				Dim LLimit As Double
-				Dim ULimit As Double
-				If .Mu > 0 Then
 					LLimit = .Mu - r.ZAlpha * StdError
 					ULimit = .Mu + r.ZAlpha * StdError
 				Else
+					' -1.7E+308 marks an undefined standard error, and undefined limits, when the
+					' prediction is not positive.
+					StdError = -1.7E+308
 					LLimit = -1.7E+308
 					ULimit = -1.7E+308
 				End If
+				_rowValues(4) = ListSamples.FormatScaledValue(_zeroValue, StdError, _formatStrings(9))
 				_rowValues(5) = ListSamples.FormatScaledValue(_zeroValue, LLimit, _formatStrings(9))
 				_rowValues(6) = ListSamples.FormatScaledValue(_zeroValue, ULimit, _formatStrings(9))
 				_rowValues(7) = ListSamples.FormatNumberValue(.T, _formatStrings(8))

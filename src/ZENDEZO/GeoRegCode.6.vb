@@ -39,19 +39,16 @@ Partial Public NotInheritable Class GeoRegCode
           ' The standard error scales with the rate; rate 4 and variance 0.0625 give 4 * 0.25 =
           ' 1.0. Abs keeps Sqrt from returning NaN on a negative value.
           PD = ObservationRows(i).Upper * Sqrt(Abs(ModelVariance))
-        Else
-          PD = -1.7E+308
-        End If
-        ReportCells(4) = ListSamples.FormatScaledValue(ReportPrecision, PD, FormatStrings(9))
-        ' Limits are rate minus and plus ZAlpha standard errors; rate 4, SE 1 and ZAlpha 1.96 give
-        ' 2.04 and 5.96.
-        If ObservationRows(i).Upper > 0 Then
+          ' Limits are rate minus and plus ZAlpha standard errors; rate 4, SE 1 and ZAlpha 1.96
+          ' give 2.04 and 5.96.
           TC = ObservationRows(i).Upper - .ZAlpha * PD
           TS = ObservationRows(i).Upper + .ZAlpha * PD
         Else
+          PD = -1.7E+308
           TC = -1.7E+308
           TS = -1.7E+308
         End If
+        ReportCells(4) = ListSamples.FormatScaledValue(ReportPrecision, PD, FormatStrings(9))
         ReportCells(5) = ListSamples.FormatScaledValue(ReportPrecision, TC, FormatStrings(9))
         ReportCells(6) = ListSamples.FormatScaledValue(ReportPrecision, TS, FormatStrings(9))
         ReportCells(7) = ListSamples.FormatNumberValue(ObservationRows(i).Kappa, FormatStrings(8))
