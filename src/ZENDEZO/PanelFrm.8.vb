@@ -1123,11 +1123,9 @@ RepeatProcedure:
                     AppHost.Forms.GetGrdForm().RefreshDescStats(False)
 
                     SetMenuItemsEnabled(Me, True, True)
-                    ' Re-arms the gate so the next call can start a run.
-                    GlobalSettings.UpdateVersionMajor = 0
-                Else
-                    GlobalSettings.UpdateVersionMajor = 0
                 End If
+                ' Re-arms the gate so the next call can start a run.
+                GlobalSettings.UpdateVersionMajor = 0
 
                 ' Cleanup runs whenever the guard and the label prompt let the call through, even
                 ' when the dispatch block was skipped. IsNormalityTested and IsPaired keep the
