@@ -67,11 +67,11 @@ Partial Public Class HelpSystemUpdaterFrm
         For i = 1 To NoOfKeyWords
             Found = True
             y = SeriesModule.SplitByAnyChar(TKeyWords(i), StringTable.ReadString(78222), TA1)
-            If y >= 2 Then KW1Str = TA1(2)
             k = SeriesModule.SplitByAnyChar(TA1(1), StringTable.ReadString(78470), TA)
             ProcStr1 = TA(1)
 
             If y >= 2 Then '  Check if this keyword has already been added
+                KW1Str = TA1(2)
                 For j = 1 To NKeyWords
                     z = SeriesModule.SplitByAnyChar(KWA(j), StringTable.ReadString(78222), TA2)
                     If (z >= 2) Then  '  If duplicate keyword add link
