@@ -1,7 +1,0 @@
-Namespace ZENDEZO
-Partial Class HistogramFrm
-    Inherits System.Windows.Forms.Form
-
-
-End Class
-End Namespace

@@ -1,9 +1,0 @@
-Namespace ZENDEZO
-Partial Public NotInheritable Class HistogramFrm
-    Inherits System.Windows.Forms.Form
-#Region " Windows Form Designer generated code "
-
-#End Region
-
-End Class
-End Namespace
