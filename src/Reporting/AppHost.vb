@@ -518,7 +518,7 @@ Namespace Reporting
                 End Get
             End Property
 
-            ' Procedure windows that a.6.Global reaches by procedure number; PanelFrm.9 names the
+            ' Procedure windows that MacroRunner.RunMacroCommand reaches by procedure number; PanelFrm.ProcedureMenus names the
             ' same ones.
             Public Function GetPanel139() As ZENDEZO.SurviveFrm
                 Return My.Forms.SurviveFrm

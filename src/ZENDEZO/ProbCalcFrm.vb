@@ -1,7 +1,7 @@
 Namespace ZENDEZO
 ''' <summary>
 ''' The probability calculator window, procedure 72: RangeSolver opens it through AppHost, PanelFrm enables and
-''' disables it with the other windows, a.6.Global moves it, and Startup.ShutdownApplication closes
+''' disables it with the other windows, MacroRunner.RunMacroCommand moves it, and Startup.ShutdownApplication closes
 ''' it when IsProbCalcOpen says it is open. It is not in the first commit; this is its plainest form,
 ''' written from those callers: an empty window that knows whether it is open.
 ''' </summary>

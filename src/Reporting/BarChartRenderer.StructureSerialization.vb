@@ -284,7 +284,7 @@ Partial Module BarChartRenderer
         Third = 2
         Fourth = 3
         ' The names the forms and reports use for the same four kinds: the bar chart form treats
-        ' First alone, Third and Fourth together and Second apart (BarChartFrm.10, .16); reports
+        ' First alone, Third and Fourth together and Second apart (BarChartFrm.LegendAndUpdateHandlers, .ControlInitializers); reports
         ' that open two plots pass First and Fourth (HeTable, Prop2StdInfer).
         Extended = First
         Standard = First

@@ -4,7 +4,7 @@ Namespace Reporting
 Partial Module RegressionModule
 
     ''' <summary>
-    ''' The test row of a sample comparison is written from the ValueNN fields (ReportBuilder9.6);
+    ''' The test row of a sample comparison is written from the ValueNN fields (ReportBuilder9.SampleValuesTable);
     ''' the other test report reads the same columns under these names.
     ''' </summary>
     Partial Public Structure AxisSettings

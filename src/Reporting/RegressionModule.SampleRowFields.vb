@@ -2,9 +2,9 @@ Namespace Reporting
 Partial Module RegressionModule
 
     ''' <summary>
-    ''' The sample rows of the two-sample report (ReportBuilder9.3, 9.9, 9.10) read the ValueNN
-    ''' fields under these names: the columns the test rows (ReportBuilder9.6) and the t tests
-    ''' (ReportBuilder9.11, 9.12) read as ValueNN keep their places.
+    ''' The sample rows of the two-sample report (ReportBuilder9.StratumTables, .CurveLimitsTable, .EquivalenceSummary) read the ValueNN
+    ''' fields under these names: the columns the test rows (ReportBuilder9.SampleValuesTable) and the t tests
+    ''' (ReportBuilder9.EquivalenceLimits, .RenderRuler) read as ValueNN keep their places.
     ''' </summary>
     Partial Public Structure AxisSettings
         ''' <summary>Value01: the number of observations (column 2 of the sample rows).</summary>
