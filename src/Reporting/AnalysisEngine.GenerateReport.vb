@@ -22,33 +22,33 @@ Partial Friend NotInheritable Class AnalysisEngine
         End With
         Format.AlphaTitle = StringTable.ReadString(181898)
         ListSamples.LoadDefaultSizes(Temp, Marker)
-        ReDim Stride(0)
-        ' Flag receives the number of parsed responses and bounds the main loop, so with no
-        ' responses nothing is analysed. Stride is reused for the factor list below, so the
+        ReDim ColumnNumbers(0)
+        ' ResponseCount receives the number of parsed responses and bounds the main loop, so with no
+        ' responses nothing is analysed. ColumnNumbers is reused for the factor list below, so the
         ' response numbers must be copied out first.
-        SpecParser.ParseIndexList(1, PanelObjects(1).V(0), GlobalSettings.FirstRowIndex, Flag, Stride, False, "")
-        If Flag > 0 Then
+        SpecParser.ParseIndexList(1, PanelObjects(1).V(0), GlobalSettings.FirstRowIndex, ResponseCount, ColumnNumbers, False, "")
+        If ResponseCount > 0 Then
             ' Responses and Factors are indexed from 1, and element 0 is unused.
-            ReDim Responses(Flag)
-            For ColumnPos = 1 To Flag
-                Responses(ColumnPos).Var.VarNo = Stride(ColumnPos)
+            ReDim Responses(ResponseCount)
+            For ColumnPos = 1 To ResponseCount
+                Responses(ColumnPos).Var.VarNo = ColumnNumbers(ColumnPos)
                 CellClassifier.SetFactorDefaults(Responses(ColumnPos))
             Next
         End If
         SpecParser.ParseIndexList(0, PanelObjects(130).V(0), GlobalSettings.FirstRowIndex, Data.RowIndex, _
-                           Stride, False, "")
+                           ColumnNumbers, False, "")
         If Data.RowIndex > 0 Then
             ReDim Factors(Data.RowIndex)
             For ColumnPos = 1 To Data.RowIndex
-                Factors(ColumnPos).Var.VarNo = Stride(ColumnPos)
+                Factors(ColumnPos).Var.VarNo = ColumnNumbers(ColumnPos)
                 CellClassifier.SetFactorDefaults(Factors(ColumnPos))
             Next
         End If
-        Bucket = 0
+        TitlesWritten = 0
         GlobalSettings.CurrentSheetFormat.ExtraRows = 100
         ChartHelpers.PollForCancel()
         AutoReportModule.ResetDocumentState(HeSetting)
-        For ResponseIndex = 1 To Flag
+        For ResponseIndex = 1 To ResponseCount
             ' Clear the per-response model state so that values from the previous response do not
             ' carry over.
             Data.ColumnIndex = 0
@@ -98,7 +98,7 @@ Partial Friend NotInheritable Class AnalysisEngine
                 ChartHelpers.PollForCancel()
                 If Opt2 <> 0 Then PlotResults()
                 ChartHelpers.PollForCancel()
-                If Bucket = 0 Then SetTitles()
+                If TitlesWritten = 0 Then SetTitles()
                 ChartHelpers.PollForCancel()
                 HeSetting.Ptt.Line1b = ProcDataHelpers.GetVarDisplayName(Responses(ResponseIndex), Temp, 0)
                 ChartHelpers.PollForCancel()
@@ -131,7 +131,7 @@ Partial Friend NotInheritable Class AnalysisEngine
             End If
             GlobalSettings.CurrentSheetFormat.ActiveFlag = -1
             ' A page break is inserted only between responses, never after the last one.
-            If ResponseIndex < Flag Then
+            If ResponseIndex < ResponseCount Then
                 AutoReportModule.HandlePageBreak(HeSetting)
                 GlobalSettings.CurrentSheetFormat.Anchored = 0
             End If

@@ -14,7 +14,7 @@ Partial Friend NotInheritable Class AnalysisEngine
             Dim lastCol = ColumnPos * 3
             CellClassifier.AddFactorVariable(Variables, firstCol, lastCol, Data.ColumnIndex, PanelObjects)
         Next
-        If Flag = 0 Then
+        If ResponseCount = 0 Then
             ErrorMessage = ErrorTexts(4)
             Exit Sub
         End If

@@ -4,7 +4,7 @@ Partial Friend NotInheritable Class AnalysisEngine
 #Region "Document Output"
 
     Private Sub SetTitles()
-        Bucket = 1
+        TitlesWritten = 1
         GlobalSettings.CurrentSheetFormat.Anchored = 0
         ' The title depends on whether any rows of the first kind are present.
         If Data.RowIndex = 0 Then

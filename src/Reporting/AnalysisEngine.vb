@@ -195,10 +195,10 @@ Partial Friend NotInheritable Class AnalysisEngine
 	''' </summary>
 	Private [Option] As String 'Exact Input Row
 	Private ResponseIndex As Integer 'Y Increment for the Laak Matrix Row
-	Private Bucket As Integer 'Y Increment for the final Sy X matrix.
+	Private TitlesWritten As Integer '1 once SetTitles has set the report titles.
 	'(Y is progressed only for those variables actually used in the equation, those above it are skipped).
     Private ColumnPos As Integer '0=X is GOOD, 7=X is BAD due to zero variance
-    Private Flag As Integer 'Counter for the Number of Bad Columns
+    Private ResponseCount As Integer 'Number of response variables parsed from panel object 1
     Private Marker As Integer
     Private Temp As Integer
     Private ShowDebug As Integer
@@ -226,7 +226,7 @@ Partial Friend NotInheritable Class AnalysisEngine
     '(X/W) -contains row weights applied to each row
     Private ScratchObj As Object 'Y, Yp, Ypstdev, Pctcovered, UT,LT
     Private Scratch1() As Double 'Vector (RROW)
-    Private Stride() As Integer 'Y Variable number
+    Private ColumnNumbers() As Integer 'Column numbers parsed from the panel (responses, then factors)
     Private IsRequired() As Integer 'Names the 11 Values stored in the Sy array.
     Private Responses() As Reporting.Factors.FactorType 'A factor matrix, same size as X.
     ''' <summary>
