@@ -9,7 +9,7 @@ Partial Friend NotInheritable Class BlandAltmanReport
         Dim x As Integer
         Dim nn As Integer
 
-        Dim Sub_Renamed As Object
+        Dim SubjectValue As Object
 
         Dim Subject() As String
         Dim CurrentSubject As Integer
@@ -23,26 +23,26 @@ Partial Friend NotInheritable Class BlandAltmanReport
         Dim TempY As Double, TempY2 As Double, TempXY As Double
         Dim CorTemp As Double, CorN As Double, CorPower As Double
 
-        Const default_Renamed As Double = 0.0#
+        Const Zero As Double = 0.0#
 
         ' The subject column is read as text and both measurement columns as numbers. Each takes
         ' the first entry of its selection array.
-        _maximum.VarNo = _rankOrder(1)
-        _maximum.InternalType = ZENDEZO.Enums._InternalType.Text
+        _groupCell.VarNo = _groupColumns(1)
+        _groupCell.InternalType = ZENDEZO.Enums._InternalType.Text
 
-        _lowerBound.VarNo = _binCounts(1)
-        _minimum.VarNo = _pixelOffsets(1)
+        _method1Cell.VarNo = _method1Columns(1)
+        _method2Cell.VarNo = _method2Columns(1)
 
-        _lowerBound.InternalType = ZENDEZO.Enums._InternalType.Numeric
-        _minimum.InternalType = ZENDEZO.Enums._InternalType.Numeric
+        _method1Cell.InternalType = ZENDEZO.Enums._InternalType.Numeric
+        _method2Cell.InternalType = ZENDEZO.Enums._InternalType.Numeric
 
         With _analysis
             ' The labels for the two methods come from the two measurement columns.
-            .VarName1 = ProcDataHelpers.FormatValueLabel(_bandCount, 0.0#, 0, _binCounts(1))
+            .VarName1 = ProcDataHelpers.FormatValueLabel(_bandCount, 0.0#, 0, _method1Columns(1))
         End With
 
         With _analysis
-            .VarName2 = ProcDataHelpers.FormatValueLabel(_bandCount, 0.0#, 0, _pixelOffsets(1))
+            .VarName2 = ProcDataHelpers.FormatValueLabel(_bandCount, 0.0#, 0, _method2Columns(1))
         End With
 
         'Update dynamic array, Subject
@@ -61,29 +61,29 @@ Partial Friend NotInheritable Class BlandAltmanReport
             End If
 
             If FilterEvaluator.CanShowRow(_currentRow, True) Then
-                _lowerBound.Row = _currentRow
-                _minimum.Row = _currentRow
-                _maximum.Row = _currentRow
+                _method1Cell.Row = _currentRow
+                _method2Cell.Row = _currentRow
+                _groupCell.Row = _currentRow
 
-                _metadata = ProcDataHelpers.GetSheetValue(_lowerBound)
-                _rawY = ProcDataHelpers.GetSheetValue(_minimum)
+                _method1Value = ProcDataHelpers.GetSheetValue(_method1Cell)
+                _method2Value = ProcDataHelpers.GetSheetValue(_method2Cell)
                 ' The subject value passes through a Strings member named at run time and is left
                 ' as an Object. The comparison and the CStr stores below use that result.
-                Sub_Renamed = NewLateBinding.LateGet(Nothing, GetType(Strings), StringTable.ReadString(456682), New Object() {ProcDataHelpers.GetSheetValue(_maximum)}, Nothing, Nothing, Nothing)
+                SubjectValue = NewLateBinding.LateGet(Nothing, GetType(Strings), StringTable.ReadString(456682), New Object() {ProcDataHelpers.GetSheetValue(_groupCell)}, Nothing, Nothing, Nothing)
 
                 CurrentSubject = 0
                 ' A row missing the subject or either measurement is dropped whole. Every stored
                 ' X1 value therefore has a matching X2 and Diff at the same index.
-                If (Not _lowerBound.IsMissing And Not _minimum.IsMissing And Not _maximum.IsMissing) Then
+                If (Not _method1Cell.IsMissing And Not _method2Cell.IsMissing And Not _groupCell.IsMissing) Then
                     If _analysis.NumSubjects = 0 Then
                         _analysis.NumSubjects = 1
-                        Subject(_analysis.NumSubjects) = CStr(Sub_Renamed)
+                        Subject(_analysis.NumSubjects) = CStr(SubjectValue)
                         CurrentSubject = 1
                     Else
                         ' Linear search over the subjects found so far; the first equal label
                         ' wins, so each distinct label maps to one subject number.
                         For x = 1 To _analysis.NumSubjects
-                            If Subject(x) = Sub_Renamed Then
+                            If Subject(x) = SubjectValue Then
                                 CurrentSubject = x
                                 Exit For
                             End If
@@ -93,7 +93,7 @@ Partial Friend NotInheritable Class BlandAltmanReport
                         'Update Number of Subjects
                         If CurrentSubject = 0 Then
                             _analysis.NumSubjects = _analysis.NumSubjects + 1
-                            Subject(_analysis.NumSubjects) = CStr(Sub_Renamed)
+                            Subject(_analysis.NumSubjects) = CStr(SubjectValue)
                             CurrentSubject = _analysis.NumSubjects
 
                         End If
@@ -105,12 +105,12 @@ Partial Friend NotInheritable Class BlandAltmanReport
                         ' first pair-count entries are filled further down.
                         _analysis.NumMeasurements = _analysis.NumMeasurements + 2
                         .SubjectNo = CurrentSubject
-                        .Subject = ProcDataHelpers.FormatValue(Sub_Renamed, _rankOrder(1))
+                        .Subject = ProcDataHelpers.FormatValue(SubjectValue, _groupColumns(1))
                         ' A subject's first pair starts its sums from zero.
                         If (.X.mi = 0) Then
-                            .X.Sum = default_Renamed
-                            .Y.Sum = default_Renamed
-                            .D.Sum = default_Renamed
+                            .X.Sum = Zero
+                            .Y.Sum = Zero
+                            .D.Sum = Zero
                         End If
 
                         .X.mi = .X.mi + 1
@@ -120,11 +120,11 @@ Partial Friend NotInheritable Class BlandAltmanReport
                         ' Per-subject arrays grow by one per pair and are 1-based, so index 0 is
                         ' unused.
                         ReDim Preserve .X1(.X.mi), .X2(.Y.mi), .Diff(.D.mi)
-                        .X1(.X.mi) = CDbl(_metadata)
-                        .X2(.Y.mi) = CDbl(_rawY)
+                        .X1(.X.mi) = CDbl(_method1Value)
+                        .X2(.Y.mi) = CDbl(_method2Value)
                         ' The difference is the first measurement plus the negated second.
                         ' Readings 10.2 and 9.8 give 0.4.
-                        .Diff(.D.mi) = SpecialFunctions.nAdd(_metadata, -_rawY)
+                        .Diff(.D.mi) = SpecialFunctions.nAdd(_method1Value, -_method2Value)
                         .X.Sum = SpecialFunctions.nAdd(.X.Sum, .X1(.X.mi))
                         .Y.Sum = SpecialFunctions.nAdd(.Y.Sum, .X2(.Y.mi))
                         .D.Sum = SpecialFunctions.nAdd(.D.Sum, .Diff(.D.mi))
@@ -141,9 +141,9 @@ Partial Friend NotInheritable Class BlandAltmanReport
 
 
         'Calculate MEANS for each subject and overall
-        _analysis.D.MeanOfMeans = default_Renamed
-        _analysis.X.MeanOfMeans = default_Renamed
-        _analysis.Y.MeanOfMeans = default_Renamed
+        _analysis.D.MeanOfMeans = Zero
+        _analysis.X.MeanOfMeans = Zero
+        _analysis.Y.MeanOfMeans = Zero
 
 
         ' The mean of means gives each subject equal weight, while the grand mean weights each
@@ -191,20 +191,20 @@ Partial Friend NotInheritable Class BlandAltmanReport
         End If
 
         ' A zero count leaves the grand mean at zero instead of dividing by it.
-        If (_analysis.D.GrandCount > default_Renamed) Then
+        If (_analysis.D.GrandCount > Zero) Then
             _analysis.D.GrandMean = _analysis.D.GrandMean / _analysis.D.GrandCount
         Else
-            _analysis.D.GrandMean = default_Renamed
+            _analysis.D.GrandMean = Zero
         End If
-        If (_analysis.X.GrandCount > default_Renamed) Then
+        If (_analysis.X.GrandCount > Zero) Then
             _analysis.X.GrandMean = _analysis.X.GrandMean / _analysis.X.GrandCount
         Else
-            _analysis.X.GrandMean = default_Renamed
+            _analysis.X.GrandMean = Zero
         End If
-        If (_analysis.Y.GrandCount > default_Renamed) Then
+        If (_analysis.Y.GrandCount > Zero) Then
             _analysis.Y.GrandMean = _analysis.Y.GrandMean / _analysis.Y.GrandCount
         Else
-            _analysis.Y.GrandMean = default_Renamed
+            _analysis.Y.GrandMean = Zero
         End If
 
         ReDim _residuals(_analysis.NumMeasurements), _predictedValues(_analysis.NumMeasurements)
@@ -225,56 +225,56 @@ Partial Friend NotInheritable Class BlandAltmanReport
 
 
         ' These totals are rebuilt by the loop below, so they must start at zero.
-        _analysis.D.Sum = default_Renamed
+        _analysis.D.Sum = Zero
         _analysis.D.Count = 0
-        _analysis.D.SSR = default_Renamed
+        _analysis.D.SSR = Zero
 
-        _analysis.D.MSSR = default_Renamed
-        _analysis.D.DFE = default_Renamed
+        _analysis.D.MSSR = Zero
+        _analysis.D.DFE = Zero
 
-        _analysis.D.SSI = default_Renamed
-        _analysis.D.MSSI = default_Renamed
-        _analysis.D.Sum_mi = default_Renamed
-        _analysis.D.Sum_mi2 = default_Renamed
-        _analysis.D.Sum_miInv = default_Renamed
+        _analysis.D.SSI = Zero
+        _analysis.D.MSSI = Zero
+        _analysis.D.Sum_mi = Zero
+        _analysis.D.Sum_mi2 = Zero
+        _analysis.D.Sum_miInv = Zero
 
-        _analysis.X.Sum = default_Renamed
+        _analysis.X.Sum = Zero
         _analysis.X.Count = 0
-        _analysis.X.SSR = default_Renamed
+        _analysis.X.SSR = Zero
 
-        _analysis.X.MSSR = default_Renamed
-        _analysis.X.DFE = default_Renamed
+        _analysis.X.MSSR = Zero
+        _analysis.X.DFE = Zero
 
-        _analysis.X.SSI = default_Renamed
-        _analysis.X.MSSI = default_Renamed
-        _analysis.X.Sum_mi = default_Renamed
-        _analysis.X.Sum_mi2 = default_Renamed
-        _analysis.X.Sum_miInv = default_Renamed
+        _analysis.X.SSI = Zero
+        _analysis.X.MSSI = Zero
+        _analysis.X.Sum_mi = Zero
+        _analysis.X.Sum_mi2 = Zero
+        _analysis.X.Sum_miInv = Zero
 
-        _analysis.Y.Sum = default_Renamed
+        _analysis.Y.Sum = Zero
         _analysis.Y.Count = 0
-        _analysis.Y.SSR = default_Renamed
+        _analysis.Y.SSR = Zero
 
-        _analysis.Y.MSSR = default_Renamed
-        _analysis.Y.DFE = default_Renamed
+        _analysis.Y.MSSR = Zero
+        _analysis.Y.DFE = Zero
 
-        _analysis.Y.SSI = default_Renamed
-        _analysis.Y.MSSI = default_Renamed
-        _analysis.Y.Sum_mi = default_Renamed
-        _analysis.Y.Sum_mi2 = default_Renamed
-        _analysis.Y.Sum_miInv = default_Renamed
+        _analysis.Y.SSI = Zero
+        _analysis.Y.MSSI = Zero
+        _analysis.Y.Sum_mi = Zero
+        _analysis.Y.Sum_mi2 = Zero
+        _analysis.Y.Sum_miInv = Zero
 
         'Calculations for Correlation
-        CorTemp = default_Renamed
-        CorN = default_Renamed
-        CorPower = default_Renamed
+        CorTemp = Zero
+        CorN = Zero
+        CorPower = Zero
 
         'Sum of Squares of Repeated Measures
         For CurrentSubject = 1 To _analysis.NumSubjects
             With _subjects(CurrentSubject)
-                .D.SSE = default_Renamed
-                .X.SSE = default_Renamed
-                .Y.SSE = default_Renamed
+                .D.SSE = Zero
+                .X.SSE = Zero
+                .Y.SSE = Zero
                 'Sum of Squares within subject (i.e. within samples of one subjects)
 
 
@@ -351,16 +351,16 @@ Partial Friend NotInheritable Class BlandAltmanReport
 
 
         'Compute the mean square error within subjects (MMSE)
-        If (_analysis.D.DFE > default_Renamed) Then
+        If (_analysis.D.DFE > Zero) Then
             _analysis.D.MSSR = _analysis.D.SSR / _analysis.D.DFE
         Else
-            _analysis.D.MSSR = default_Renamed
+            _analysis.D.MSSR = Zero
         End If
         'compute lambda
 
         TempX10 = _analysis.D.Nobs * _analysis.D.Nobs - _analysis.D.Sum_mi2
         T = (_analysis.NumSubjects - 1) * _analysis.D.Nobs
-        If (T > default_Renamed) Then
+        If (T > Zero) Then
             _analysis.D.Lambda = TempX10 / T
         Else
             _analysis.D.Lambda = 1.0#
@@ -371,16 +371,16 @@ Partial Friend NotInheritable Class BlandAltmanReport
         F = _analysis.NumSubjects / _analysis.D.Sum_miInv
 
 
-        If (_analysis.X.DFE > default_Renamed) Then
+        If (_analysis.X.DFE > Zero) Then
             _analysis.X.MSSR = _analysis.X.SSR / _analysis.X.DFE
         Else
-            _analysis.X.MSSR = default_Renamed
+            _analysis.X.MSSR = Zero
         End If
         'compute lambda
 
         TempX10 = _analysis.X.Nobs * _analysis.X.Nobs - _analysis.X.Sum_mi2
         T = (_analysis.NumSubjects - 1) * _analysis.X.Nobs
-        If (T > default_Renamed) Then
+        If (T > Zero) Then
             _analysis.X.Lambda = TempX10 / T
         Else
             _analysis.X.Lambda = 1.0#
@@ -388,16 +388,16 @@ Partial Friend NotInheritable Class BlandAltmanReport
 
         _analysis.X.Lambdaa = _analysis.X.Sum_miInv / _analysis.NumSubjects
 
-        If (_analysis.Y.DFE > default_Renamed) Then
+        If (_analysis.Y.DFE > Zero) Then
             _analysis.Y.MSSR = _analysis.Y.SSR / _analysis.Y.DFE
         Else
-            _analysis.Y.MSSR = default_Renamed
+            _analysis.Y.MSSR = Zero
         End If
         'compute lambda
 
         TempY2 = _analysis.Y.Nobs * _analysis.Y.Nobs - _analysis.Y.Sum_mi2
         TempXY = (_analysis.NumSubjects - 1) * _analysis.Y.Nobs
-        If (TempXY > default_Renamed) Then
+        If (TempXY > Zero) Then
             _analysis.Y.Lambda = TempY2 / TempXY
         Else
             _analysis.Y.Lambda = 1.0#
@@ -406,13 +406,13 @@ Partial Friend NotInheritable Class BlandAltmanReport
         _analysis.Y.Lambdaa = _analysis.Y.Sum_miInv / _analysis.NumSubjects
 
         'Compute the between subjects sum of squares (and mean square) (SSI and MSSI)
-        _analysis.D.SSI = default_Renamed
-        _analysis.X.SSI = default_Renamed
-        _analysis.Y.SSI = default_Renamed
+        _analysis.D.SSI = Zero
+        _analysis.X.SSI = Zero
+        _analysis.Y.SSI = Zero
 
-        _analysis.D.SSIa = default_Renamed
-        _analysis.X.SSIa = default_Renamed
-        _analysis.Y.SSIa = default_Renamed
+        _analysis.D.SSIa = Zero
+        _analysis.X.SSIa = Zero
+        _analysis.Y.SSIa = Zero
         For CurrentSubject = 1 To _analysis.NumSubjects
             With _subjects(CurrentSubject)
                 ' SSI weights each subject's squared deviation from the grand mean by its pair
@@ -452,13 +452,13 @@ Partial Friend NotInheritable Class BlandAltmanReport
 
         ' Between-subject variance is (MSSI − MSSR) / Lambda, floored at zero. With MSSI 2.0, MSSR
         ' 0.5 and Lambda 3.1 it is 0.484.
-        If (_analysis.D.Lambda > default_Renamed) Then
+        If (_analysis.D.Lambda > Zero) Then
             _analysis.D.Sigma2_dI = (_analysis.D.MSSI - _analysis.D.Sigma2_dw) / (_analysis.D.Lambda)
             If (_analysis.D.Sigma2_dI < 0#) Then
-                _analysis.D.Sigma2_dI = default_Renamed
+                _analysis.D.Sigma2_dI = Zero
             End If
         Else
-            _analysis.D.Sigma2_dI = default_Renamed
+            _analysis.D.Sigma2_dI = Zero
         End If
         ' Variance of a single difference is the within component plus the between component.
         _analysis.D.Sigma2_d = _analysis.D.Sigma2_dw + _analysis.D.Sigma2_dI
@@ -545,7 +545,7 @@ Partial Friend NotInheritable Class BlandAltmanReport
 
         ' With fewer than two subjects, F and the quantile terms are set to 1 so the divisions
         ' below stay finite.
-        If (_analysis.D.B.n - 1.0#) > default_Renamed Then
+        If (_analysis.D.B.n - 1.0#) > Zero Then
             ' F here is the same count term as Lambda.
             _analysis.D.B.F = (_analysis.D.B.Nobs * _analysis.D.B.Nobs - _analysis.D.B.Sum_mi2) / (_analysis.D.B.Nobs * (_analysis.D.B.n - 1.0#))
             ' TruncatedMean is taken at α/2 and 1 − α/2 with n − 1 as second argument. The first
@@ -559,7 +559,7 @@ Partial Friend NotInheritable Class BlandAltmanReport
             _analysis.D.B.Chi2n1a1 = 1.0#
         End If
 
-        If (_analysis.D.B.Nobs - _analysis.D.B.n > default_Renamed) Then
+        If (_analysis.D.B.Nobs - _analysis.D.B.n > Zero) Then
             _analysis.D.B.Chi2Nna = DistributionFunctions.TruncatedMean(_analysis.CIAlpha / 2.0, _analysis.D.B.Nobs - _analysis.D.B.n)
 
             _analysis.D.B.Chi2Nna1 = DistributionFunctions.TruncatedMean(1.0# - _analysis.CIAlpha / 2.0, _analysis.D.B.Nobs - _analysis.D.B.n)
@@ -621,7 +621,7 @@ Partial Friend NotInheritable Class BlandAltmanReport
         _analysis.D.Ba.B = _analysis.D.MeanOfMeans
         _analysis.D.Ba.MSSI = _analysis.D.MSSIa
         _analysis.D.Ba.MSSR = _analysis.D.MSSR
-        If (_analysis.D.Ba.Sum_miInv > default_Renamed) Then
+        If (_analysis.D.Ba.Sum_miInv > Zero) Then
             ' F is the harmonic mean of the pair counts. With 2, 3 and 5 pairs, Σ(1/mi) = 1.0333
             ' and F = 3 / 1.0333 ≈ 2.90.
             _analysis.D.Ba.F = _analysis.D.Ba.n / _analysis.D.Ba.Sum_miInv
@@ -633,7 +633,7 @@ Partial Friend NotInheritable Class BlandAltmanReport
             _analysis.D.Ba.Chi2n1a = 1.0#
             _analysis.D.Ba.Chi2n1a1 = 1.0#
         End If
-        If (_analysis.D.Ba.Nobs - _analysis.D.Ba.n > default_Renamed) Then
+        If (_analysis.D.Ba.Nobs - _analysis.D.Ba.n > Zero) Then
             _analysis.D.Ba.Chi2Nna = DistributionFunctions.TruncatedMean((_analysis.CIAlpha / 2.0), (_analysis.D.Ba.Nobs - _analysis.D.Ba.n))
 
             _analysis.D.Ba.Chi2Nna1 = DistributionFunctions.TruncatedMean(1.0# - _analysis.CIAlpha / 2.0, _analysis.D.Ba.Nobs - _analysis.D.Ba.n)
@@ -674,13 +674,13 @@ Partial Friend NotInheritable Class BlandAltmanReport
         _analysis.D.Ba.U7 = _analysis.D.Ba.H7 + _analysis.D.Ba.H6 - _analysis.D.Ba.L6
 
         _analysis.X.Sigma2_dw = _analysis.X.MSSR
-        If (_analysis.X.Lambda > default_Renamed) Then
+        If (_analysis.X.Lambda > Zero) Then
             _analysis.X.Sigma2_dI = (_analysis.X.MSSI - _analysis.X.Sigma2_dw) / (_analysis.X.Lambda)
             If (_analysis.X.Sigma2_dI < 0#) Then
-                _analysis.X.Sigma2_dI = default_Renamed
+                _analysis.X.Sigma2_dI = Zero
             End If
         Else
-            _analysis.X.Sigma2_dI = default_Renamed
+            _analysis.X.Sigma2_dI = Zero
         End If
 
 
@@ -694,13 +694,13 @@ Partial Friend NotInheritable Class BlandAltmanReport
         ComputeInterval(_analysis.CIAlpha, _analysis.NumSubjects, _analysis.X.MeanOfMeans, _analysis.X.Sigma2_da, _analysis.X.Sigma_da, _analysis.X.BCa.LCL, _analysis.X.BCa.UCL)
 
         _analysis.Y.Sigma2_dw = _analysis.Y.MSSR
-        If (_analysis.Y.Lambda > default_Renamed) Then
+        If (_analysis.Y.Lambda > Zero) Then
             _analysis.Y.Sigma2_dI = (_analysis.Y.MSSI - _analysis.Y.Sigma2_dw) / (_analysis.Y.Lambda)
             If (_analysis.Y.Sigma2_dI < 0#) Then
-                _analysis.Y.Sigma2_dI = default_Renamed
+                _analysis.Y.Sigma2_dI = Zero
             End If
         Else
-            _analysis.Y.Sigma2_dI = default_Renamed
+            _analysis.Y.Sigma2_dI = Zero
         End If
         _analysis.Y.Sigma2_d = _analysis.Y.Sigma2_dw + _analysis.Y.Sigma2_dI
         ComputeInterval(_analysis.CIAlpha, _analysis.NumSubjects, _analysis.Y.GrandMean, _analysis.Y.Sigma2_d, _analysis.Y.Sigma_d, _analysis.Y.BC.LCL, _analysis.Y.BC.UCL)
@@ -749,7 +749,7 @@ Partial Friend NotInheritable Class BlandAltmanReport
         ' Arrays are trimmed to the counts in M1, M2 and Diff before sorting. _residuals,
         ' _predictedValues and _diffValues are each sorted separately. After this, an index no
         ' longer links them to each other or to _objectX, _columnValues, _groupIds and _rowNames.
-        If _analysis.M1.N > default_Renamed Then
+        If _analysis.M1.N > Zero Then
 
             ReDim Preserve _residuals(CInt(_analysis.M1.N)), _objectX(CInt(_analysis.M1.N)), _columnValues(CInt(_analysis.M1.N))
             Call ArraySorter.SortLeadingDoubles(CInt(_analysis.M1.N), _residuals)

@@ -10,33 +10,33 @@ Partial Friend NotInheritable Class BlandAltmanReport
         Dim Dx, Dy As Double
         Dim Z As Double
         Dim SMt, SMt2 As Double
-        Dim Num1, Num2 As Integer
+        Dim MaxColumn1, MaxColumn2 As Integer
         Dim n1, n2 As Integer
         Dim j As Integer
 
         Dim RevCode As Integer
         RevCode = 2
 
-        ' Arrays are 1-based and slot 0 is unused. Num1 ends as the largest column number in
-        ' _binCounts, so Xi can be indexed directly by VarNo.
-        ReDim _measurements(_analysis.NumVars1)
-        Num1 = 0
+        ' Arrays are 1-based and slot 0 is unused. MaxColumn1 ends as the largest column number in
+        ' _method1Columns, so Xi can be indexed directly by VarNo.
+        ReDim _method1Cells(_analysis.NumVars1)
+        MaxColumn1 = 0
         For V1 = 1 To _analysis.NumVars1
-            _measurements(V1).VarNo = _binCounts(V1)
-            _measurements(V1).InternalType = Enums._InternalType.Numeric
-            If _binCounts(V1) > Num1 Then Num1 = _binCounts(V1)
+            _method1Cells(V1).VarNo = _method1Columns(V1)
+            _method1Cells(V1).InternalType = Enums._InternalType.Numeric
+            If _method1Columns(V1) > MaxColumn1 Then MaxColumn1 = _method1Columns(V1)
         Next
 
-        _analysis.VarName1 = ListSamples.BuildRangeString(_analysis.NumVars1, _binCounts)
+        _analysis.VarName1 = ListSamples.BuildRangeString(_analysis.NumVars1, _method1Columns)
 
-        ReDim _referenceValues(_analysis.NumVars2)
-        Num2 = 0
+        ReDim _method2Cells(_analysis.NumVars2)
+        MaxColumn2 = 0
         For V2 = 1 To _analysis.NumVars2
-            _referenceValues(V2).VarNo = _pixelOffsets(V2)
-            _referenceValues(V2).InternalType = Enums._InternalType.Numeric
-            If _pixelOffsets(V2) > Num2 Then Num2 = _pixelOffsets(V2)
+            _method2Cells(V2).VarNo = _method2Columns(V2)
+            _method2Cells(V2).InternalType = Enums._InternalType.Numeric
+            If _method2Columns(V2) > MaxColumn2 Then MaxColumn2 = _method2Columns(V2)
         Next
-        _analysis.VarName2 = ListSamples.BuildRangeString(_analysis.NumVars2, _pixelOffsets)
+        _analysis.VarName2 = ListSamples.BuildRangeString(_analysis.NumVars2, _method2Columns)
 
         _analysis.D.Count = 0
         _analysis.D.MeanOfMeans = 0
@@ -56,8 +56,8 @@ Partial Friend NotInheritable Class BlandAltmanReport
 
         ' Xi and Yi are sized by the largest column number, not the variable count, because values
         ' are read back as Xi(VarNo).
-        ReDim Xi(Num1)
-        ReDim Yi(Num2)
+        ReDim Xi(MaxColumn1)
+        ReDim Yi(MaxColumn2)
 
         For _currentRow = 1 To _analysis.NumRows
             ' Every 1000 rows the loop checks for cancellation and writes a progress note.
@@ -67,10 +67,10 @@ Partial Friend NotInheritable Class BlandAltmanReport
             End If
             If FilterEvaluator.CanShowRow(_currentRow, True) Then
                 n1 = 0
-                Call ProcDataHelpers.LoadRowValuesOrBlank(_currentRow, _analysis.NumVars1, _measurements, Xi, n1)
+                Call ProcDataHelpers.LoadRowValuesOrBlank(_currentRow, _analysis.NumVars1, _method1Cells, Xi, n1)
 
                 n2 = 0
-                Call ProcDataHelpers.LoadRowValuesOrBlank(_currentRow, _analysis.NumVars2, _referenceValues, Yi, n2)
+                Call ProcDataHelpers.LoadRowValuesOrBlank(_currentRow, _analysis.NumVars2, _method2Cells, Yi, n2)
 
                 ' A row becomes a subject only when n1 and n2 both stay below the variable count
                 ' for their method. Subjects with no readings for one method are still stored,
@@ -85,9 +85,9 @@ Partial Friend NotInheritable Class BlandAltmanReport
                         .X.Mean = 0
                         .X.mi = 0
                         For j = 1 To _analysis.NumVars1
-                            If Not _measurements(j).IsMissing Then
+                            If Not _method1Cells(j).IsMissing Then
                                 .X.mi = .X.mi + 1
-                                .X1(.X.mi) = CDbl(Xi(_measurements(j).VarNo))
+                                .X1(.X.mi) = CDbl(Xi(_method1Cells(j).VarNo))
                                 .X.Mean = SpecialFunctions.AddValues(.X.Mean, .X1(.X.mi))
                             End If
                         Next
@@ -117,9 +117,9 @@ Partial Friend NotInheritable Class BlandAltmanReport
                         ReDim .X2(_analysis.NumVars2)
                         .Y.Mean = 0
                         For j = 1 To _analysis.NumVars2
-                            If Not _referenceValues(j).IsMissing Then
+                            If Not _method2Cells(j).IsMissing Then
                                 .Y.mi = .Y.mi + 1
-                                .X2(.Y.mi) = CDbl(Yi(_referenceValues(j).VarNo))
+                                .X2(.Y.mi) = CDbl(Yi(_method2Cells(j).VarNo))
                                 .Y.Mean = SpecialFunctions.AddValues(.Y.Mean, .X2(.Y.mi))
                             End If
                         Next

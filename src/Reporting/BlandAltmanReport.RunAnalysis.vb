@@ -11,13 +11,13 @@ Namespace Reporting
 
             Dim e, g, i, j As Integer
 
-            _lowerBound.VarNo = _binCounts(1)
-            _minimum.VarNo = _pixelOffsets(1)
-            _lowerBound.InternalType = ZENDEZO.Enums._InternalType.Numeric
-            _minimum.InternalType = ZENDEZO.Enums._InternalType.Numeric
+            _method1Cell.VarNo = _method1Columns(1)
+            _method2Cell.VarNo = _method2Columns(1)
+            _method1Cell.InternalType = ZENDEZO.Enums._InternalType.Numeric
+            _method2Cell.InternalType = ZENDEZO.Enums._InternalType.Numeric
 
-            _analysis.VarName1 = ProcDataHelpers.FormatValueLabel(_bandCount, 0, 0, _binCounts(1))
-            _analysis.VarName2 = ProcDataHelpers.FormatValueLabel(_bandCount, 0, 0, _pixelOffsets(1))
+            _analysis.VarName1 = ProcDataHelpers.FormatValueLabel(_bandCount, 0, 0, _method1Columns(1))
+            _analysis.VarName2 = ProcDataHelpers.FormatValueLabel(_bandCount, 0, 0, _method2Columns(1))
 
             For _currentRow = 1 To _analysis.NumRows
                 ' Every 1000 rows, polls for cancel and writes the current row number to the notes
@@ -27,13 +27,13 @@ Namespace Reporting
                     StyleMapper.AppendLine(_panel.RichTextBox_Notes, StringTable.ReadString(570508) & CStr(_currentRow))
                 End If
                 If FilterEvaluator.CanShowRow(_currentRow, True) Then
-                    _lowerBound.Row = _currentRow
-                    _minimum.Row = _currentRow
-                    _metadata = ProcDataHelpers.GetSheetValue(_lowerBound)
-                    _rawY = ProcDataHelpers.GetSheetValue(_minimum)
+                    _method1Cell.Row = _currentRow
+                    _method2Cell.Row = _currentRow
+                    _method1Value = ProcDataHelpers.GetSheetValue(_method1Cell)
+                    _method2Value = ProcDataHelpers.GetSheetValue(_method2Cell)
                     ' A pair is used only when both methods have a value on the same row; a row
                     ' with one side missing is dropped entirely.
-                    If Not _lowerBound.IsMissing And Not _minimum.IsMissing Then
+                    If Not _method1Cell.IsMissing And Not _method2Cell.IsMissing Then
                         _normTestIndex = _normTestIndex + 1
                         ' Subjects are numbered consecutively, so SubjectNo can differ from the
                         ' sheet row kept in Row when rows are filtered out or have a missing
@@ -48,8 +48,8 @@ Namespace Reporting
                             ReDim .X1(1)
                             ReDim .X2(1)
                             ReDim .Diff(1)
-                            .X1(1) = CDbl(_metadata)
-                            .X2(1) = CDbl(_rawY)
+                            .X1(1) = CDbl(_method1Value)
+                            .X2(1) = CDbl(_method2Value)
                             .X.Mean = .X1(1)
                             .Y.Mean = .X2(1)
                             ' The difference is method 1 minus method 2; for example, 12.5 and 10
@@ -195,8 +195,8 @@ Namespace Reporting
             _scatterMaker.GroupsActive = 0
             ' -1 is Visual Basic True, so row labels are turned on.
             _scatterMaker.RowLabelsActive = -1
-            _scatterMaker.XVarNo = _lowerBound.VarNo
-            _scatterMaker.YVarNo = _minimum.VarNo
+            _scatterMaker.XVarNo = _method1Cell.VarNo
+            _scatterMaker.YVarNo = _method2Cell.VarNo
 
             _analysis.NumPlots = 0
             _analysis.NumPlots1 = 0
@@ -207,7 +207,7 @@ Namespace Reporting
             End If
 
             If _enableSecondPlot <> 0 Then
-                _upperBound = _lowerBound
+                _upperBound = _method1Cell
                 PlotRenderer2.ShowProbPlot(_panelObjects(28), _panelObjects(29), _bandCount, _analysis.NumPlots, _analysis.WmfName, _analysis.Diff.N, _diffValues, StringTable.ReadString(939255) & _analysis.VarName1 & StringTable.ReadString(1753) & _analysis.VarName2, _panel, 1, 0, 0)
                 ChartHelpers.PollForCancel()
             End If

@@ -270,8 +270,8 @@ Partial Friend NotInheritable Class BlandAltmanReport
             .Labels.XVar = StringTable.ReadString(181901)  '(X1+X2)/2
             .Labels.YVar = StringTable.ReadString(939255) & _analysis.VarName1 & StringTable.ReadString(1753) & _analysis.VarName2   '(Measure A - Measure B)
             .Labels.LabelT = StringTable.ReadString(64275)  'Title
-            ' _rankOrder must hold an element at index 1.
-            .Labels.GroupLabel = ProcDataHelpers.FormatValueLabel(_bandCount, 0.0, 0, _rankOrder(1))
+            ' _groupColumns must hold an element at index 1.
+            .Labels.GroupLabel = ProcDataHelpers.FormatValueLabel(_bandCount, 0.0, 0, _groupColumns(1))
             .DataLabelVar = 0
             .Labels.LabelX = .Labels.XVar
             .Labels.LabelY = .Labels.YVar

@@ -55,17 +55,17 @@ Partial Friend NotInheritable Class BlandAltmanReport
     Dim _lowerLimits As Double()
     Dim _m2Moments As Double()
     Dim _diffMoments As Double()
-    Dim _rankOrder As Integer()
+    Dim _groupColumns As Integer()
     Dim _confidence As Double
     Dim _dataPoints() As PlotStructures.AlphaResult
     Dim _tolerance As Double
-    Dim _lowerBound As Values.ValueType
+    Dim _method1Cell As Values.ValueType
     Dim _upperBound As Values.ValueType
-    Dim _minimum As Values.ValueType
-    Dim _maximum As Values.ValueType
+    Dim _method2Cell As Values.ValueType
+    Dim _groupCell As Values.ValueType
     Dim _bandCount As Integer
-    Dim _binCounts As Integer()
-    Dim _pixelOffsets As Integer()
+    Dim _method1Columns As Integer()
+    Dim _method2Columns As Integer()
     Dim _cachedState As Object
     Dim _selectedItem As Object
     Dim _selectedIndex As Integer
@@ -75,11 +75,11 @@ Partial Friend NotInheritable Class BlandAltmanReport
     Dim _predictedValues As Double()
 
     Dim _columnValues As Object()
-    Dim _metadata As Object
-    Dim _measurements As Values.ValueType()
+    Dim _method1Value As Object
+    Dim _method1Cells As Values.ValueType()
     Dim _deviationY As Double
-    Dim _rawY As Object
-    Dim _referenceValues As Values.ValueType()
+    Dim _method2Value As Object
+    Dim _method2Cells As Values.ValueType()
 
 
     Friend Sub GenerateReport(ByRef procId As Integer, ByRef panelObjects As Reporting2.PanelObjType(), ByRef frm As ZENDEZO.PanelFrm)
@@ -109,8 +109,8 @@ Partial Friend NotInheritable Class BlandAltmanReport
         _xLabel = ListSamples.BuildPatternForLevel(_panelObjects(9).V(0), _sampleSize)
         _unitLabel = ListSamples.BuildPatternForLevel(_panelObjects(10).V(0), _sampleSize)
         _yLabel = ListSamples.BuildPatternForLevel(_panelObjects(8).V(0), _sampleSize)
-        ReDim _binCounts(0)
-        ReDim _pixelOffsets(0)
+        ReDim _method1Columns(0)
+        ReDim _method2Columns(0)
         _pageWidth = CInt(_panelObjects(14).V(0))
         ' The layout option picks how the paired columns are read: 0 is one set of pair data, 1 is
         ' two sets, and 2 is grouped pairs with a group column.
@@ -120,8 +120,8 @@ Partial Friend NotInheritable Class BlandAltmanReport
             Case 0
                 ' Both lists are parsed before any check, so NumVars1 and NumVars2 are set even
                 ' when the first check fails.
-                SpecParser.ParseIndexList(1, _panelObjects(16).V(0), GlobalSettings.FirstRowIndex, _analysis.NumVars1, _binCounts, False, "")
-                SpecParser.ParseIndexList(1, _panelObjects(17).V(0), GlobalSettings.FirstRowIndex, _analysis.NumVars2, _pixelOffsets, False, "")
+                SpecParser.ParseIndexList(1, _panelObjects(16).V(0), GlobalSettings.FirstRowIndex, _analysis.NumVars1, _method1Columns, False, "")
+                SpecParser.ParseIndexList(1, _panelObjects(17).V(0), GlobalSettings.FirstRowIndex, _analysis.NumVars2, _method2Columns, False, "")
                 ' Each check stores its message in _footnote before jumping, because NoDataFound
                 ' shows _footnote as the message.
                 If _analysis.NumVars1 = 0 Then _footnote = StringTable.ReadString(938662) : GoTo NoDataFound
@@ -137,8 +137,8 @@ Partial Friend NotInheritable Class BlandAltmanReport
 
                 '	LAYOUT FOR TWO SETS OF PAIR DATA
             Case 1
-                SpecParser.ParseIndexList(1, _panelObjects(2).V(0), GlobalSettings.FirstRowIndex, _analysis.NumVars1, _binCounts, False, "")
-                SpecParser.ParseIndexList(1, _panelObjects(3).V(0), GlobalSettings.FirstRowIndex, _analysis.NumVars2, _pixelOffsets, False, "")
+                SpecParser.ParseIndexList(1, _panelObjects(2).V(0), GlobalSettings.FirstRowIndex, _analysis.NumVars1, _method1Columns, False, "")
+                SpecParser.ParseIndexList(1, _panelObjects(3).V(0), GlobalSettings.FirstRowIndex, _analysis.NumVars2, _method2Columns, False, "")
                 ' This layout only checks that each list is not empty, so several columns per
                 ' method are accepted here.
                 If _analysis.NumVars1 = 0 Then _footnote = StringTable.ReadString(938662) : GoTo NoDataFound
@@ -151,11 +151,11 @@ Partial Friend NotInheritable Class BlandAltmanReport
             Case 2
                 Dim numGroupVars As Integer
                 numGroupVars = 0
-                ' The group column list goes into _rankOrder, and exactly one group column is
+                ' The group column list goes into _groupColumns, and exactly one group column is
                 ' required.
-                SpecParser.ParseIndexList(1, _panelObjects(18).V(0), GlobalSettings.FirstRowIndex, numGroupVars, _rankOrder, False, "")
-                SpecParser.ParseIndexList(1, _panelObjects(26).V(0), GlobalSettings.FirstRowIndex, _analysis.NumVars1, _binCounts, False, "")
-                SpecParser.ParseIndexList(1, _panelObjects(27).V(0), GlobalSettings.FirstRowIndex, _analysis.NumVars2, _pixelOffsets, False, "")
+                SpecParser.ParseIndexList(1, _panelObjects(18).V(0), GlobalSettings.FirstRowIndex, numGroupVars, _groupColumns, False, "")
+                SpecParser.ParseIndexList(1, _panelObjects(26).V(0), GlobalSettings.FirstRowIndex, _analysis.NumVars1, _method1Columns, False, "")
+                SpecParser.ParseIndexList(1, _panelObjects(27).V(0), GlobalSettings.FirstRowIndex, _analysis.NumVars2, _method2Columns, False, "")
                 If numGroupVars = 0 Then _footnote = StringTable.ReadString(939038) : GoTo NoDataFound
                 If numGroupVars > 1 Then _footnote = StringTable.ReadString(939135) : GoTo NoDataFound
                 If _analysis.NumVars1 = 0 Then _footnote = StringTable.ReadString(938662) : GoTo NoDataFound
