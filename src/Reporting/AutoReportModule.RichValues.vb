@@ -7,12 +7,12 @@ Namespace Reporting
         ''' build up a line. Formatted and Line2 write the whole accumulated text and then clear
         ''' AllString.
         ''' </summary>
-        Public Sub WriteRichValue(ByVal choice As ContentKind, ByRef AllString As String, ByRef obj As Object, ByRef dec As Integer, ByRef Font As Reporting2.HeType)
+        Public Sub WriteRichValue(ByVal choice As ContentKind, ByRef AllString As String, ByRef value As Object, ByRef dec As Integer, ByRef Font As Reporting2.HeType)
             Dim r As Reporting2.TextFormat, rbold As Reporting2.TextFormat
             Dim noColor As Color
             Select Case choice
                 Case ContentKind.Plain
-                    AllString = AllString & FormatValue(obj, dec) & StringTable.ReadString(279731)
+                    AllString = AllString & FormatValue(value, dec) & StringTable.ReadString(279731)
                 Case ContentKind.Formatted
                     r.Font.Bold = Font.Bold
                     r.Font.Italics = Font.Italics
@@ -24,7 +24,7 @@ Namespace Reporting
                     Else
                         r.Color = Color.FromArgb(GlobalSettings.TitleFontSize)
                     End If
-                    AllString = AllString & FormatValue(obj, dec) & StringTable.ReadString(530262)
+                    AllString = AllString & FormatValue(value, dec) & StringTable.ReadString(530262)
                     InsertRun(AllString, r, True)
                     GlobalSettings.ActiveSheetIndex = 0
                     r.Font.Underline = 0
@@ -39,7 +39,7 @@ Namespace Reporting
                     Else
                         rbold.Color = Font.Color
                     End If
-                    AllString = AllString & FormatValue(obj, dec)
+                    AllString = AllString & FormatValue(value, dec)
                     InsertRun(AllString, rbold, False)
                     ' Underline is switched off before the trailing separator is written as its
                     ' own run, so only the value text carries the caller's underline.
@@ -55,13 +55,13 @@ Namespace Reporting
         ''' Same accumulation rules as WriteRichValue, but runs are appended and take the current
         ''' text line's font size.
         ''' </summary>
-        Public Sub WriteTrimmedValue(ByVal choice As ContentKind, ByRef AllString As String, ByRef obj As Object, ByRef dec As Integer, ByRef Font As Reporting2.HeType)
+        Public Sub WriteTrimmedValue(ByVal choice As ContentKind, ByRef AllString As String, ByRef value As Object, ByRef dec As Integer, ByRef Font As Reporting2.HeType)
             Dim stringtemp As String
             Dim r As Reporting2.TextFormat, c As Reporting2.TextFormat, r1 As Reporting2.TextFormat
             Dim noColor As Color
             Select Case choice
                 Case ContentKind.Plain
-                    AllString = AllString & FormatValue(obj, dec) & StringTable.ReadString(279731)
+                    AllString = AllString & FormatValue(value, dec) & StringTable.ReadString(279731)
                 Case ContentKind.Formatted
                     r.Font.Bold = Font.Bold
                     r.Font.Italics = Font.Italics
@@ -71,7 +71,7 @@ Namespace Reporting
                     Else
                         r.Color = Color.FromArgb(GlobalSettings.TitleFontSize)
                     End If
-                    AllString = AllString & FormatValue(obj, dec)
+                    AllString = AllString & FormatValue(value, dec)
                     ' If the accumulated text holds nothing but whitespace and the two table
                     ' strings removed here, a blank line is written instead of an empty run.
                     ' AllString is still cleared.
@@ -97,10 +97,10 @@ Namespace Reporting
                     Else
                         c.Color = Font.Color
                     End If
-                    AllString = AllString & FormatValue(obj, dec) & If(choice = ContentKind.Line2, StringTable.ReadString(279731), "")
+                    AllString = AllString & FormatValue(value, dec) & If(choice = ContentKind.Line2, StringTable.ReadString(279731), "")
                     AppendRun(AllString, c, False)
                     AllString = ""
-                ' Inline writes only the text already in AllString. obj and dec are not used here.
+                ' Inline writes only the text already in AllString. value and dec are not used here.
                 Case ContentKind.Inline
                     r1.Font.Bold = Font.Bold
                     r1.Font.Italics = Font.Italics
@@ -177,19 +177,19 @@ Namespace Reporting
         ''' The arrays are built 1-based. Slot 0 is left empty and the values start at index 1.
         ''' </summary>
         Public Sub SetValues(ByVal value1 As Object, ByVal f As Reporting2.TextFormat, ByVal Font As Reporting2.HeType)
-            Dim obj(1) As Object
-            obj(1) = value1
+            Dim values(1) As Object
+            values(1) = value1
             Dim fmts(1) As Reporting2.TextFormat
             fmts(1) = f
-            WriteStyledRow(obj, fmts, Font)
+            WriteStyledRow(values, fmts, Font)
         End Sub
 
         Public Sub SetValues(ByVal value1 As Object, ByVal value2 As Integer, ByVal Font As Reporting2.HeType)
-            Dim obj(1) As Object
-            obj(1) = value1
-            Dim val(1) As Integer
-            val(1) = value2
-            WriteStyledRow(obj, val, Font)
+            Dim values(1) As Object
+            values(1) = value1
+            Dim precisions(1) As Integer
+            precisions(1) = value2
+            WriteStyledRow(values, precisions, Font)
         End Sub
 
         Public Sub WriteColoredValue(ByVal value1 As Object, ByVal value2 As Integer, ByVal color1 As Color, ByVal f As Reporting2.HeType)
@@ -217,11 +217,11 @@ Namespace Reporting
         End Sub
 
         Public Sub SetSectionValues(ByVal value1 As Object, ByVal value2 As Integer, ByVal Font As Reporting2.HeType)
-            Dim obj(1) As Object
-            obj(1) = value1
-            Dim val(1) As Integer
-            val(1) = value2
-            WriteRedRow(obj, val, Font)
+            Dim values(1) As Object
+            values(1) = value1
+            Dim precisions(1) As Integer
+            precisions(1) = value2
+            WriteRedRow(values, precisions, Font)
         End Sub
 
         Public Sub WriteSectionTitle(ByVal value1 As Object, ByVal value2 As Integer, ByRef Font As Reporting2.HeType)
@@ -233,11 +233,11 @@ Namespace Reporting
         ''' Font.
         ''' </summary>
         Public Sub WriteSectionTitle(ByVal value1 As Object, ByVal str As String, ByVal value2 As Integer, ByRef Font As Reporting2.HeType)
-            Dim obj(1) As Object
-            obj(1) = value1
-            Dim val(1) As Integer
-            val(1) = value2
-            WriteSectionTitle(obj, str, val, Font)
+            Dim values(1) As Object
+            values(1) = value1
+            Dim precisions(1) As Integer
+            precisions(1) = value2
+            WriteSectionTitle(values, str, precisions, Font)
             Font.FirstSectionTitle = 0
         End Sub
 
@@ -246,8 +246,8 @@ Namespace Reporting
         End Sub
 
         Public Sub WriteSectionLabel(ByVal value1 As Object, ByVal str As String, ByVal value2 As Integer, ByRef Font As Reporting2.HeType)
-            Dim obj(1) As Object
-            obj(1) = value1
+            Dim values(1) As Object
+            values(1) = value1
             Dim tt1 As String
             If str = "" Then
                 tt1 = ""
@@ -255,21 +255,21 @@ Namespace Reporting
                 tt1 = StringTable.ReadString(49839) & str & StringTable.ReadString(37224)
             End If
             Dim ds As String = CStr(value1) & tt1
-            Dim val(1) As Integer
-            val(1) = value2
+            Dim precisions(1) As Integer
+            precisions(1) = value2
             ' When LegendFontSize is 0, the bracketed str is folded into the single title text.
             ' Otherwise the title keeps value1 alone, and str is written below as a second title
             ' line.
             If GlobalSettings.LegendFontSize = 0 Then
-                obj(1) = ds
+                values(1) = ds
             End If
-            WriteSectionTitle(obj, ds, val, Font)
+            WriteSectionTitle(values, ds, precisions, Font)
             ' This is reset after the first title call, so the optional second line is written
             ' with FirstSectionTitle already 0.
             Font.FirstSectionTitle = 0
             If GlobalSettings.LegendFontSize <> 0 And str <> "" Then
-                obj(1) = StringTable.ReadString(37525) & str & StringTable.ReadString(37224)
-                WriteSectionTitle(obj, "", val, Font)
+                values(1) = StringTable.ReadString(37525) & str & StringTable.ReadString(37224)
+                WriteSectionTitle(values, "", precisions, Font)
             End If
         End Sub
 
@@ -287,13 +287,13 @@ Namespace Reporting
         End Sub
 
         Public Sub SetValues(ByVal value1 As Object, ByVal value2 As Integer, ByVal value3 As Object, ByVal value4 As Integer, ByVal Font1 As Reporting2.HeType)
-            Dim obj(2) As Object
-            obj(1) = value1
-            obj(2) = value3
-            Dim val(2) As Integer
-            val(1) = value2
-            val(2) = value4
-            WriteStyledRow(obj, val, Font1)
+            Dim values(2) As Object
+            values(1) = value1
+            values(2) = value3
+            Dim precisions(2) As Integer
+            precisions(1) = value2
+            precisions(2) = value4
+            WriteStyledRow(values, precisions, Font1)
         End Sub
 
         ''' <summary>
@@ -301,17 +301,17 @@ Namespace Reporting
         ''' as columns.
         ''' </summary>
         Public Sub SetValues(ByVal value1 As Object, ByVal value2 As Integer, ByVal value3 As Object, ByVal value4 As Integer, ByVal value5 As Object, ByVal value6 As Integer, ByVal value7 As Object, ByVal value8 As Integer, ByVal Font1 As Reporting2.HeType)
-            Dim obj(4) As Object
-            obj(1) = value1
-            obj(2) = value3
-            obj(3) = value5
-            obj(4) = value7
-            Dim val(4) As Integer
-            val(1) = value2
-            val(2) = value4
-            val(3) = value6
-            val(4) = value8
-            WriteStyledRow(obj, val, Font1)
+            Dim values(4) As Object
+            values(1) = value1
+            values(2) = value3
+            values(3) = value5
+            values(4) = value7
+            Dim precisions(4) As Integer
+            precisions(1) = value2
+            precisions(2) = value4
+            precisions(3) = value6
+            precisions(4) = value8
+            WriteStyledRow(values, precisions, Font1)
         End Sub
 
         Public Sub InsertEmfImage(ByVal fn As String, ByVal pw As Integer, ByVal pic_ratio As Double)
