@@ -8,9 +8,9 @@ Partial Module AutoReportModule
 		Dim GivenWidth As String
 		Dim W As String
 
-		Dim Beg_Renamed As Integer
-		Dim Fin_Renamed As Integer
-		Dim Num As Integer
+		Dim SpanStart As Integer
+		Dim SpanEnd As Integer
+		Dim SplitCount As Integer
 
 		Dim I As Integer
 		Dim N, N_R As Integer
@@ -32,11 +32,11 @@ Partial Module AutoReportModule
 					' NumRows is taken from the first spanned word only when the caller passes 0;
 					' later words reuse it.
 					If NumRows = 0 Then
-						ParseColumnSpan(V(I), 1, Beg_Renamed, Fin_Renamed, MatPrintRec.NumColumns)
-						NumRows = Fin_Renamed - Beg_Renamed + 1
+						ParseColumnSpan(V(I), 1, SpanStart, SpanEnd, MatPrintRec.NumColumns)
+						NumRows = SpanEnd - SpanStart + 1
 					End If
-					ParseColumnSpan(V(I), 2, Beg_Renamed, Fin_Renamed, NumColumns)
-					Pointer = Fin_Renamed - Beg_Renamed + 1
+					ParseColumnSpan(V(I), 2, SpanStart, SpanEnd, NumColumns)
+					Pointer = SpanEnd - SpanStart + 1
 					' Clip the span so the columns taken so far never pass NumRows; for example
 					' NumRows 5, HideColumn 3 and a span of 4 give Pointer 2 and HideColumn 5.
 					If HideColumn + Pointer > NumRows Then
@@ -47,7 +47,7 @@ Partial Module AutoReportModule
 					If Pointer > 0 Then
 						HideColumn = HideColumn + Pointer
 						Dim tempV1(0) As String
-						Num = SeriesModule.SplitByAnyChar(V(I), StringTable.ReadString(244243), tempV1)
+						SplitCount = SeriesModule.SplitByAnyChar(V(I), StringTable.ReadString(244243), tempV1)
 						W = W & tempV1(1) & StringTable.ReadString(244243) & CStr(Pointer)
 					Else
 						ColWidth = ""

@@ -112,17 +112,17 @@ Partial Module AutoReportModule
         ' element 0 is unused.
         If canvas.MeasureString(text, textFont).Width >= maxWidth Then
             If separator = " " Then
-                Dim flag As Boolean = False
+                Dim madeReplacement As Boolean = False
                 ' Occurrences of this entry are replaced before splitting on spaces. Only when a
                 ' replacement was made does each part later have another entry turned into a
                 ' space.
                 Do While InStr(text, StringTable.ReadString(121311)) <> 0
-                    flag = True
+                    madeReplacement = True
                     text = Replace(text, StringTable.ReadString(121311), StringTable.ReadString(533311), 1, , CompareMethod.Binary)
                 Loop
 
                 partCount = SeriesModule.SplitOnSpaces(text, parts)
-                If flag Then
+                If madeReplacement Then
                     For partIndex As Integer = 1 To partCount
                         parts(partIndex) = Replace(parts(partIndex), StringTable.ReadString(388016), " ", 1, , CompareMethod.Binary)
                     Next
