@@ -251,7 +251,7 @@ Partial Module CurveModels
 
     Function ComputeStandardError(ByVal x As Double, ByVal Y As Double, ByRef Fit As RegressionModule.CFitType) As Double
 
-        Dim Sum, Step_Renamed, Increment, FitVal As Double
+        Dim Sum, StepSize, SavedBeta, FitVal As Double
 
         ComputeStandardError = -1.7E+308
         If x = -1.7E+308 Or Y = -1.7E+308 Then Exit Function
@@ -263,17 +263,17 @@ Partial Module CurveModels
                 ' FixedBound is zero keep a zero gradient and add nothing to the variance sum.
                 If (Not Fit.FPT.FixedBound(IndexI) = 0.0# AndAlso _
                     Y <> -1.7E+308) Then
-                    Increment = Fit.FPT.Beta(IndexI)
+                    SavedBeta = Fit.FPT.Beta(IndexI)
                     ' Forward-difference step scaled to the parameter's size, so small and large
                     ' coefficients get a comparable relative nudge. With DerivStep = 1E-4 and Beta
                     ' = 2 the step is 1E-4 * 2.0001, about 2.0E-4.
-                    Step_Renamed = Fit.FPT.DerivStep * (System.Math.Abs(Increment) + Fit.FPT.DerivStep)
-                    ' Beta is shifted in place inside Fit and must be put back from Increment
+                    StepSize = Fit.FPT.DerivStep * (System.Math.Abs(SavedBeta) + Fit.FPT.DerivStep)
+                    ' Beta is shifted in place inside Fit and must be put back from SavedBeta
                     ' afterwards, or later evaluations use the perturbed coefficient.
-                    Fit.FPT.Beta(IndexI) = Fit.FPT.Beta(IndexI) + Step_Renamed
+                    Fit.FPT.Beta(IndexI) = Fit.FPT.Beta(IndexI) + StepSize
                     FitVal = EvaluateModel(x, Fit.FPT.NumParms, Fit.FPT.MaxPower, Fit.FPT.Model1, Fit.FPT.Beta, Fit.FPT.Inn, Fit.FPT.Add, Fit.FPT.Mult)
-                    If FitVal <> -1.7E+308 Then Fit.FPT.Gradient(IndexI) = (FitVal - Y) / Step_Renamed
-                    Fit.FPT.Beta(IndexI) = Increment
+                    If FitVal <> -1.7E+308 Then Fit.FPT.Gradient(IndexI) = (FitVal - Y) / StepSize
+                    Fit.FPT.Beta(IndexI) = SavedBeta
                 End If
             Next IndexI
 
