@@ -113,7 +113,7 @@ Namespace Reporting
         ''' mode computes (Sum w*x)^2 / Sum w and tests it with 1 degree of freedom. Before any
         ''' exit, Tilt is set to the missing marker and Origin to 0.5.
         ''' </summary>
-        Private Sub ComputeWeightedStatistics(ByRef Mode As Integer, ByRef K As Integer, ByRef Event_Renamed() As EstimateTypes.ConLimType, ByRef ChiSqU As MetaDataModel.MemberData)
+        Private Sub ComputeWeightedStatistics(ByRef Mode As Integer, ByRef K As Integer, ByRef Estimates() As EstimateTypes.ConLimType, ByRef ChiSqU As MetaDataModel.MemberData)
             Dim i As Integer
             Dim Sum1, Sum2 As Double
             Dim WgtArray() As Double
@@ -129,7 +129,7 @@ Namespace Reporting
                 If K <= 1 Then Exit Sub
                 Sum1 = 0
                 For i = 1 To K
-                    With Event_Renamed(i)
+                    With Estimates(i)
                         ' The weight is 1/SE^2. For example, SE 0.5 gives weight 4. A zero SE
                         ' would divide by zero, so it gets weight 1 instead.
                         WgtArray(i) = .SE * .SE
@@ -149,7 +149,7 @@ Namespace Reporting
                 Sum1 = 0
                 Sum2 = 0
                 For i = 1 To K
-                    With Event_Renamed(i)
+                    With Estimates(i)
                         WgtArray(i) = .SE * .SE
                         If WgtArray(i) > 0 Then
                             WgtArray(i) = 1 / WgtArray(i)
@@ -170,7 +170,7 @@ Namespace Reporting
         ''' <summary>
         ''' Computes Cochran's Q = Sum w*(x - pooled estimate)^2 with K-1 degrees of freedom.
         ''' </summary>
-        Private Sub ComputeVarianceStatistics(ByRef K As Integer, ByRef Event_Renamed() As EstimateTypes.ConLimType, ByRef ChiSqU As MetaDataModel.MemberData)
+        Private Sub ComputeVarianceStatistics(ByRef K As Integer, ByRef Estimates() As EstimateTypes.ConLimType, ByRef ChiSqU As MetaDataModel.MemberData)
             Dim i As Integer
             Dim Variance, Sum1, Sum2, Estimate As Double
             Dim WgtArray() As Double
@@ -189,7 +189,7 @@ Namespace Reporting
             Sum2 = 0
             Dim Mean, Diff As Double
             For i = 1 To K
-                With Event_Renamed(i)
+                With Estimates(i)
                     WgtArray(i) = .SE * .SE
                     If WgtArray(i) > 0 Then
                         WgtArray(i) = 1 / WgtArray(i)
@@ -220,7 +220,7 @@ Namespace Reporting
                 Variance = Variance / (K - 1)
                 ChiSqU.Tilt = 0
                 For i = 1 To K
-                    ChiSqU.Tilt = ChiSqU.Tilt + WgtArray(i) * ((Event_Renamed(i).Value - Estimate) ^ 2)
+                    ChiSqU.Tilt = ChiSqU.Tilt + WgtArray(i) * ((Estimates(i).Value - Estimate) ^ 2)
                 Next i
                 ChiSqU.Origin = 1 - DistributionFunctions.ChiSquareCdf(ChiSqU.Tilt, ChiSqU.Area)
             End If
