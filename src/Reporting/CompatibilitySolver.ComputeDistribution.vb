@@ -15,10 +15,10 @@ Namespace Reporting
 			ReDim _weights(Bound)
 			ReDim Forces(Bound)
 			'Compute CellCount
-			Misses = 1
-			' Misses is the number of cells. For factors with 2 and 3 categories it is 6.
+			CellCount = 1
+			' CellCount is the number of cells. For factors with 2 and 3 categories it is 6.
 			For Group = 1 To Sample
-				Misses = Misses * Weights(Group)
+				CellCount = CellCount * Weights(Group)
 			Next Group
 
 			'Initialize memory
@@ -30,17 +30,17 @@ Namespace Reporting
 			End If
 
 			'Create the Condition Matricies and CellCount
-			Misses = 1
+			CellCount = 1
 			For Group = 1 To Sample
-				Misses = Misses * Weights(Group)
+				CellCount = CellCount * Weights(Group)
 				Counts(Group) = 1
 				Orders(Group) = 1
 			Next Group
-			ReDim Profiles(Misses)
-			ReDim Ratios(Misses)
+			ReDim Profiles(CellCount)
+			ReDim Ratios(CellCount)
 			ReDim Starts(Bound)
 			Delta = 0
-			For Run = 1 To Misses
+			For Run = 1 To CellCount
 				PatternTables.ComputeLinearSum(Sample, Counts, Pairs, Retries)
 				' A zero or negative weight has no log, so the run stops here and the message
 				' lists that cell's category labels between messages 71 and 73.
@@ -168,7 +168,7 @@ Namespace Reporting
 				Orders(Group) = 1
 			Next Group
 
-			For Run = 1 To Misses
+			For Run = 1 To CellCount
 
 				PatternTables.ComputeLinearSum(Sample, Counts, Pairs, Retries)
 
@@ -212,7 +212,7 @@ Namespace Reporting
 					Counts(Group) = 1
 					Orders(Group) = 1
 				Next Group
-				For Run = 1 To Misses
+				For Run = 1 To CellCount
 					PatternTables.ComputeLinearSum(Sample, Counts, Pairs, Retries)
 					_weights(Retries) = _weights(Retries) + Load
 					AdvanceCounters()

@@ -12,12 +12,12 @@ Namespace Reporting
 
             Beam = 2
 
-            ' Snapshot Ratios and Profiles for indexes 0 to Misses before the two calls below, so
+            ' Snapshot Ratios and Profiles for indexes 0 to CellCount before the two calls below, so
             ' the loop at the end can put them back.
-            ReDim lastProfiles(Misses)
-            ReDim lastRatios(Misses)
+            ReDim lastProfiles(CellCount)
+            ReDim lastRatios(CellCount)
 
-            For Run = 0 To Misses
+            For Run = 0 To CellCount
                 lastRatios(Run) = Ratios(Run)
                 lastProfiles(Run) = Profiles(Run)
             Next
@@ -168,9 +168,9 @@ Namespace Reporting
                                 Next
                             End If
                         Next
-                        ' Delta is added, the sum is divided by Misses squared, and the root is
-                        ' taken. With a sum of 8, Delta 10 and Misses 3: 18 / 9 = 2, root 1.414.
-                        Forces(Retries) = (Forces(Retries) + Delta) / Misses / Misses
+                        ' Delta is added, the sum is divided by CellCount squared, and the root is
+                        ' taken. With a sum of 8, Delta 10 and CellCount 3: 18 / 9 = 2, root 1.414.
+                        Forces(Retries) = (Forces(Retries) + Delta) / CellCount / CellCount
                         Forces(Retries) = Sqrt(Forces(Retries))
                         PatternTables.AdvanceCombinationInt(Sample, Weights, Counts, Orders)
                     Next
@@ -178,7 +178,7 @@ Namespace Reporting
             Next
 
             ' Index 0 takes only the Delta part.
-            Forces(0) = Delta / Misses / Misses
+            Forces(0) = Delta / CellCount / CellCount
             Forces(0) = Sqrt(Forces(0))
 
             RowCount = 1
@@ -188,7 +188,7 @@ Namespace Reporting
                 Counts(Group) = 1
             Next
 
-            For Run = 1 To Misses
+            For Run = 1 To CellCount
                 PatternTables.ComputeLinearSum(Sample, Counts, Pairs, Retries)
                 _weights(Retries) = lastProfiles(Run)
                 Profiles(Run) = lastProfiles(Run)

@@ -3,7 +3,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private Sub ProcessNotes()
         Prefix = Suffix
         StyleMapper.AppendLine(_panel.RichTextBox_Notes, _messages(36) & StringTable.ReadString(50523) & Prefix)
-        Flag = Misses
+        CoefficientBound = CellCount
         Column = 0
         ListSamples.RemoveAllOccurrences(Prefix, StringTable.ReadString(50523))
         Prefix = UCase(Prefix)
@@ -28,9 +28,9 @@ Partial Friend NotInheritable Class CompatibilitySolver
             End If
         Next _rowIndex
 
-        Plate = Column * Misses + Column
+        Plate = Column * CellCount + Column
         Reactions = New Double(Plate) {}
-        Coefficients = New Double(Flag) {}
+        Coefficients = New Double(CoefficientBound) {}
         Deflections = New Double(Cycle) {}
 
         Lengths = New Integer(Column) {}
@@ -66,7 +66,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
         Limit = 0
         Torque = 0
 
-        For _rowIndex = 1 To Misses
+        For _rowIndex = 1 To CellCount
             ' Torque is the Pearson X-squared sum of (observed - expected)^2 / expected, and Limit
             ' is the G-squared sum of observed * ln(observed / expected), doubled below.
             Torque = Torque + (Profiles(_rowIndex) - Ratios(_rowIndex)) ^ 2.0# / Ratios(_rowIndex)
@@ -104,13 +104,13 @@ Partial Friend NotInheritable Class CompatibilitySolver
                 Exit Sub
             Else
                 ' Bin is the full cell count. Weights 2, 3 and 4 give 24 cells, which must not
-                ' exceed Misses.
+                ' exceed CellCount.
                 Bin = Bin * Weights(Height)
             End If
         Next Height
 
 
-        If Bin > Misses Then
+        If Bin > CellCount Then
             Basis = 2
             Exit Sub
         End If
@@ -182,7 +182,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
                 Flags(Checks) = -1
                 Bin = Bin * Weights(Checks)
             Next Height
-            If Bin > Flag Then
+            If Bin > CoefficientBound Then
                 Basis = 2
                 Exit Sub
             End If
@@ -206,7 +206,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
             For Height = 1 To Sample
                 Ids(Height) = Grid(Height, _rowIndex)
             Next Height
-            AccumulateTerms(Sample, Profiles, Reactions, Lengths(_rowIndex), Misses, Plate, Weights, Ids)
+            AccumulateTerms(Sample, Profiles, Reactions, Lengths(_rowIndex), CellCount, Plate, Weights, Ids)
         Next _rowIndex
 
         ChartHelpers.PollForCancel()
@@ -217,8 +217,8 @@ Partial Friend NotInheritable Class CompatibilitySolver
                 For Height = 1 To Sample
                     Ids(Height) = Grid(Height, _rowIndex)
                 Next Height
-                AccumulateTerms(Sample, Ratios, Coefficients, 1, Misses, Flag, Weights, Ids)
-                ComputeCorrectionTerms(Sample, Ratios, Coefficients, Reactions, Lengths(_rowIndex), Misses, Flag, Plate, Weights, Ids, Axial)
+                AccumulateTerms(Sample, Ratios, Coefficients, 1, CellCount, CoefficientBound, Weights, Ids)
+                ComputeCorrectionTerms(Sample, Ratios, Coefficients, Reactions, Lengths(_rowIndex), CellCount, CoefficientBound, Plate, Weights, Ids, Axial)
             Next _rowIndex
             Deflections(Checks) = Axial
             ' Iteration stops at the first pass whose accumulated Axial falls below Ratio, and

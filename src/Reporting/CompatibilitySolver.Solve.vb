@@ -138,9 +138,9 @@ Namespace Reporting
                     End If
                 Next
             Next
-            ' The result starts from Misses - 1, and each marked key's band is subtracted. For
-            ' example, Misses 16 with three marked bands of 1 each gives 12.
-            Bands(Bolt) = Misses - 1
+            ' The result starts from CellCount - 1, and each marked key's band is subtracted. For
+            ' example, CellCount 16 with three marked bands of 1 each gives 12.
+            Bands(Bolt) = CellCount - 1
             For Height = 1 To Weld
                 If Markers(Height) = 1 Then
                     Bands(Bolt) = Bands(Bolt) - Bands(Height)

@@ -149,8 +149,8 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private Row As Integer
     Private Quantity As Integer
     Private Hits As Integer
-    Private Misses As Integer
-    Private Flag As Integer
+    Private CellCount As Integer
+    Private CoefficientBound As Integer
     Private Pairs() As Integer
     Private Edges() As Integer
     Private Pitch As Integer
