@@ -184,9 +184,9 @@ Namespace Reporting
                 If _chartParams.CalcRows.RowKeepMethod = 1 Then
                     _chartParams.KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, PanelObjects(242).V(0))
                     ReDim RandomFactors(1)
-                    ProcDataHelpers.InitializeFactors(PanelObjects(242).V(0), 0, 0, Flag, RandomFactors)
+                    ProcDataHelpers.InitializeFactors(PanelObjects(242).V(0), 0, 0, RowRuleVarCount, RandomFactors)
                     HiddenCount = 0
-                    If Flag > 0 Then
+                    If RowRuleVarCount > 0 Then
                         _chartParams.KeepRowsCalcMultVar = RandomFactors(1).Var.VarNo
                         _chartParams.KeepRowsCalcMultVarFormat = RandomFactors(1).Var.Format
                         _chartParams.KeepRowsCalcMultVarDataType = RandomFactors(1).Var.DataType
@@ -547,9 +547,9 @@ Namespace Reporting
                 If _chartParams.CalcRows.RowKeepMethod = 1 Then
                     _chartParams.KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, PanelObjects(247).V(0))
                     ReDim RandomFactors(1)
-                    ProcDataHelpers.InitializeFactors(PanelObjects(247).V(0), 0, 0, Flag, RandomFactors)
+                    ProcDataHelpers.InitializeFactors(PanelObjects(247).V(0), 0, 0, RowRuleVarCount, RandomFactors)
                     HiddenCount = 0
-                    If Flag > 0 Then
+                    If RowRuleVarCount > 0 Then
                         _chartParams.KeepRowsCalcMultVar = RandomFactors(1).Var.VarNo
                         _chartParams.KeepRowsCalcMultVarFormat = RandomFactors(1).Var.Format
                         _chartParams.KeepRowsCalcMultVarDataType = RandomFactors(1).Var.DataType

@@ -183,7 +183,7 @@ Partial Friend NotInheritable Class ControlChartBuilder
     Private Total As Integer
     Private Checkpoint As Integer
     Private Marker As Integer
-    Private Flag As Integer
+    Private RowRuleVarCount As Integer
     Private Tag As Integer
     Private Mask As Integer
     Private Code As Integer
