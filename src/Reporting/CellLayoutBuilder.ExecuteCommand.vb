@@ -74,7 +74,7 @@ Partial Friend NotInheritable Class CellLayoutBuilder
 
                 If Len(_errorMessage) > 0 Then GoTo AbnormalExit
 
-                Call InputParser.SplitSegments(_inputLine, _statusCode, _aliasNames, _itemCount, _errorMessage)
+                Call InputParser.SplitSegments(_inputLine, _aliasCount, _aliasNames, _itemCount, _errorMessage)
 
                 If Len(_errorMessage) > 0 Then GoTo AbnormalExit
 

@@ -242,13 +242,13 @@ Partial Friend NotInheritable Class CellLayoutBuilder
     End Sub
 
     ''' <summary>
-    ''' Replaces each prefix-plus-formatted-number token for 1.._statusCode with the quoted alias
+    ''' Replaces each prefix-plus-formatted-number token for 1.._aliasCount with the quoted alias
     ''' before parsing the variable list.
     ''' </summary>
     Private Sub ReplacePlaceholders()
 
         Dim i As Integer
-        For i = 1 To _statusCode
+        For i = 1 To _aliasCount
             _inputLine = Replace(_inputLine, StringTable.ReadString(388185) & Format(i, StringTable.ReadString(525706)), ListSamples.Quote(_aliasNames(i), False))
         Next i
 

@@ -187,7 +187,7 @@ Partial Friend NotInheritable Class CellLayoutBuilder
     Private _dialectVersion As Integer
 
     Private _errorMessage2 As String
-    Private _statusCode As Integer
+    Private _aliasCount As Integer
     Private _modeFlags As Integer
     Private _countOffset As Integer
     Private _keyCount As Integer
