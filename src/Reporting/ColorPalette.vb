@@ -455,10 +455,10 @@ Partial Module ColorPalette
     End Sub
 
     ''' <summary>
-    ''' Grows AA only when Num1 or Num2 exceeds the current upper bound, and never shrinks it. A
+    ''' Grows AA only when NeededRow or NeededCol exceeds the current upper bound, and never shrinks it. A
     ''' Nothing table counts as bounds (0, 0).
     ''' </summary>
-    Public Sub ResizeTable(ByVal Num1 As Integer, ByVal Num2 As Integer, ByRef AA(,) As Object, Optional ByVal ExtraR As Integer = 100, Optional ByVal ExtraC As Integer = 100)
+    Public Sub ResizeTable(ByVal NeededRow As Integer, ByVal NeededCol As Integer, ByRef AA(,) As Object, Optional ByVal ExtraR As Integer = 100, Optional ByVal ExtraC As Integer = 100)
         Dim NumRows, NumCols As Integer
         If AA Is Nothing Then
             NumRows = 0
@@ -467,20 +467,20 @@ Partial Module ColorPalette
             NumRows = AA.GetUpperBound(0)
             NumCols = AA.GetUpperBound(1)
         End If
-        ' Growth is added to the current bound, not to the request. Bounds (5, 5) with Num1 = 8,
-        ' Num2 = 3 and the default extras become (105, 5).
-        If (Num1 > NumRows) Or (Num2 > NumCols) Then
-            ' An extra of 0 means grow exactly to the requested size. Bounds (5, 5) with Num1 = 8,
-            ' Num2 = 3 and ExtraR = 0 become (8, 5).
-            If ExtraC = 0 Then ExtraC = Num2 - NumCols
-            If ExtraR = 0 Then ExtraR = Num1 - NumRows
+        ' Growth is added to the current bound, not to the request. Bounds (5, 5) with NeededRow = 8,
+        ' NeededCol = 3 and the default extras become (105, 5).
+        If (NeededRow > NumRows) Or (NeededCol > NumCols) Then
+            ' An extra of 0 means grow exactly to the requested size. Bounds (5, 5) with NeededRow = 8,
+            ' NeededCol = 3 and ExtraR = 0 become (8, 5).
+            If ExtraC = 0 Then ExtraC = NeededCol - NumCols
+            If ExtraR = 0 Then ExtraR = NeededRow - NumRows
 
             ' Only the dimension that is too small is enlarged, and the other keeps its bound.
-            If (Num1 > NumRows) And (Num2 > NumCols) Then
+            If (NeededRow > NumRows) And (NeededCol > NumCols) Then
                 ExpandMatrix(NumRows + ExtraR, NumCols + ExtraC, AA)
-            ElseIf Num1 > NumRows Then
+            ElseIf NeededRow > NumRows Then
                 ExpandMatrix(NumRows + ExtraR, NumCols, AA)
-            ElseIf Num2 > NumCols Then
+            ElseIf NeededCol > NumCols Then
                 ExpandMatrix(NumRows, NumCols + ExtraC, AA)
             End If
         End If
@@ -489,7 +489,7 @@ Partial Module ColorPalette
     ''' <summary>
     ''' String version of the Object overload, with the same rules.
     ''' </summary>
-    Public Sub ResizeTable(ByVal Num1 As Integer, ByVal Num2 As Integer, ByRef AA(,) As String, Optional ByVal ExtraR As Integer = 100, Optional ByVal ExtraC As Integer = 100)
+    Public Sub ResizeTable(ByVal NeededRow As Integer, ByVal NeededCol As Integer, ByRef AA(,) As String, Optional ByVal ExtraR As Integer = 100, Optional ByVal ExtraC As Integer = 100)
         Dim NumRows, NumCols As Integer
         If AA Is Nothing Then
             NumRows = 0
@@ -498,33 +498,33 @@ Partial Module ColorPalette
             NumRows = AA.GetUpperBound(0)
             NumCols = AA.GetUpperBound(1)
         End If
-        If (Num1 > NumRows) Or (Num2 > NumCols) Then
-            If ExtraC = 0 Then ExtraC = Num2 - NumCols
-            If ExtraR = 0 Then ExtraR = Num1 - NumRows
+        If (NeededRow > NumRows) Or (NeededCol > NumCols) Then
+            If ExtraC = 0 Then ExtraC = NeededCol - NumCols
+            If ExtraR = 0 Then ExtraR = NeededRow - NumRows
 
-            If (Num1 > NumRows) And (Num2 > NumCols) Then
+            If (NeededRow > NumRows) And (NeededCol > NumCols) Then
                 ExpandMatrix(NumRows + ExtraR, NumCols + ExtraC, AA)
-            ElseIf Num1 > NumRows Then
+            ElseIf NeededRow > NumRows Then
                 ExpandMatrix(NumRows + ExtraR, NumCols, AA)
-            ElseIf Num2 > NumCols Then
+            ElseIf NeededCol > NumCols Then
                 ExpandMatrix(NumRows, NumCols + ExtraC, AA)
             End If
         End If
     End Sub
 
     ''' <summary>
-    ''' Grows A by Extra past its current upper bound when Num exceeds that bound, keeping the
-    ''' contents through ReDim Preserve. A bound of 10 with Num = 11 becomes 110, and a Nothing
+    ''' Grows A by Extra past its current upper bound when NeededIndex exceeds that bound, keeping the
+    ''' contents through ReDim Preserve. A bound of 10 with NeededIndex = 11 becomes 110, and a Nothing
     ''' array becomes A(Extra).
     ''' </summary>
-    Public Sub EnsureArrayCapacity(ByVal Num As Integer, ByRef A() As Object, Optional ByVal Extra As Integer = 100)
+    Public Sub EnsureArrayCapacity(ByVal NeededIndex As Integer, ByRef A() As Object, Optional ByVal Extra As Integer = 100)
         Dim N As Integer
         If A Is Nothing Then
             N = 0
         Else
             N = A.GetUpperBound(0)
         End If
-        If Num > N Then
+        If NeededIndex > N Then
             ReDim Preserve A(N + Extra)
         End If
     End Sub
