@@ -497,7 +497,7 @@ Module DendroLayout
         Dim YOffD1 As Integer, YOffD2 As Integer, YOffsetD As Integer, YOffsetV As Integer, YOffV1 As Integer, YOffV2 As Integer
         Dim YPos1 As Double, YPos2 As Double, YPos As Double, YPos5 As Double
         Dim XPos1 As Double, XPos2 As Double, XPos As Double, XPos5 As Double
-        Dim Num As Double, Numm1 As Double, dMin As Double, dRange As Double, dValue As Double
+        Dim FractionH As Double, FractionV As Double, dMin As Double, dRange As Double, dValue As Double
         Dim RefText As LegendStructures.TextLineStructure
         Dim BackMinXLab As Double, BackMaxXLab As Double, LabPos As Double, XLab As Double, YLab As Double
         Dim AnnText As LegendStructures.TextLineStructure
@@ -848,24 +848,24 @@ Module DendroLayout
                             Case 0
                             Case 1
                                 RefText.Text = VDataAxp.Ref.Label.Text
-                                Num = 0
-                                Numm1 = 0
+                                FractionH = 0
+                                FractionV = 0
                                 If IsNumeric(sRefStr) Then
                                     dMin = SpecialFunctions.CountCombinations(VDataAxp.Ref.Maximum, VDataAxp.Ref.Minimum)
                                     dRange = Math.Abs(VDataAxp.Ref.Maximum - VDataAxp.Ref.Minimum)
                                     ' A zero reference range is treated as 1 so the division below
-                                    ' cannot fail. A non-numeric value leaves Num and Numm1 at 0,
+                                    ' cannot fail. A non-numeric value leaves FractionH and FractionV at 0,
                                     ' which places the label at the axis start.
                                     If (dRange = 0) Then dRange = 1
                                     dValue = SpecialFunctions.ParseNumber(sRefStr, 0)
-                                    ' Num and Numm1 are the value's fraction of the range. With
+                                    ' FractionH and FractionV are the value's fraction of the range. With
                                     ' dMin 0 and dRange 50, a value of 10 gives 0.2, or 0.8 once
                                     ' flipped. iFlipH is set by layouts 2, 3, 5 and 7, and iFlipV
                                     ' by layouts 1, 3, 6 and 7.
-                                    Num = (dValue - dMin) / dRange
-                                    Numm1 = (dValue - dMin) / dRange
-                                    If (iFlipH = 1) Then Num = 1 - Num
-                                    If (iFlipV = 1) Then Numm1 = 1 - Numm1
+                                    FractionH = (dValue - dMin) / dRange
+                                    FractionV = (dValue - dMin) / dRange
+                                    If (iFlipH = 1) Then FractionH = 1 - FractionH
+                                    If (iFlipV = 1) Then FractionV = 1 - FractionV
                                 End If
                                 With VDataAxp.TickInfo.MajorPositions(j)
                                     Select Case iDim0
@@ -876,9 +876,9 @@ Module DendroLayout
                                             YPos5 += VtoDensp * VDataAxp.Ref.Label.MarginAbove(VDataAxp.Ref.Label.LayType)
                                             ' The position runs from AxBeg toward the smaller
                                             ' coordinate, whichever end is larger. For example,
-                                            ' AxBeg 400, AxEnd 100 and Num 0.2 give 340, before
+                                            ' AxBeg 400, AxEnd 100 and FractionH 0.2 give 340, before
                                             ' the jfx2 + 1 offset is added.
-                                            YPos = YPos1 - Num * Math.Abs(YPos1 - YPos2) + jfx2 + 1
+                                            YPos = YPos1 - FractionH * Math.Abs(YPos1 - YPos2) + jfx2 + 1
                                             If VDataAxp.Ref.Active <> 0 Then
                                                 Call PlotFormFactory.DrawTextLine(RefText, VDataAxp.Ref.LabWidth, VDataAxp.Ref.LabHeight, CInt(YPos), CInt(YPos5), MinorDirHt, grDen)
                                             End If
@@ -886,7 +886,7 @@ Module DendroLayout
                                         Case 1
                                             XPos1 = BackBeg
                                             XPos2 = BackEnd
-                                            XPos = XPos1 - Numm1 * Math.Abs(XPos1 - XPos2) + jfy2 + 1
+                                            XPos = XPos1 - FractionV * Math.Abs(XPos1 - XPos2) + jfy2 + 1
                                             XPos5 = Height + jfx2 + OffV1
                                             XPos5 += HtoDensp * VDataAxp.Ref.Label.MarginAbove(VDataAxp.Ref.Label.LayType)      ' adjust for any refs
                                             If VDataAxp.Ref.Active <> 0 Then
