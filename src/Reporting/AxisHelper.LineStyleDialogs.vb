@@ -367,11 +367,11 @@ Partial Module AxisHelper
 
    End Sub
 
-   Friend Sub DrawBoxOutline(ByVal num As Integer, ByVal line As LineGroupsStructure, ByVal axX1 As Integer,
+   Friend Sub DrawBoxOutline(ByVal groupIndex As Integer, ByVal line As LineGroupsStructure, ByVal axX1 As Integer,
                               ByVal axX2 As Integer, ByVal ayY1 As Integer, ByVal ayY2 As Integer,
                               ByRef g3d As System.Drawing.Graphics)
 
-      Call DrawBoxOutline(GetLineFormat(num, line), axX1, axX2, ayY1, ayY2, g3d)
+      Call DrawBoxOutline(GetLineFormat(groupIndex, line), axX1, axX2, ayY1, ayY2, g3d)
 
    End Sub
 

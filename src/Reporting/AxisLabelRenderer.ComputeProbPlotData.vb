@@ -31,12 +31,12 @@ Partial Friend Module AxisLabelRenderer
 			'   The MemberwiseClone method is not accessible to derived classes of  |
 			'   different assemblies.                                               |
 			
-			Dim Obj As New ProbPlotInType
+			Dim copy As New ProbPlotInType
 			Dim J As Integer
 			
-			Obj.Version = Me.Version
-			Obj.InString = Me.InString
-			Obj.SPL = CType(Me.SPL.Clone, LegendStructures.SpInParmsType)
+			copy.Version = Me.Version
+			copy.InString = Me.InString
+			copy.SPL = CType(Me.SPL.Clone, LegendStructures.SpInParmsType)
 			
 			' A missing data array stays Nothing in the copy.
 			If Not Me.XYData Is Nothing Then
@@ -44,14 +44,14 @@ Partial Friend Module AxisLabelRenderer
 				'Get Array Size
 				Dim NN As Integer = Me.XYData.GetUpperBound(0)
 				
-				ReDim Obj.XYData(NN)
+				ReDim copy.XYData(NN)
 				For J = 0 To NN
-					Obj.XYData(J) = CType(Me.XYData(J).Clone, LegendStructures.PlotArrayType)
+					copy.XYData(J) = CType(Me.XYData(J).Clone, LegendStructures.PlotArrayType)
 				Next J
 				
 			End If
 			
-			Clone = Obj
+			Clone = copy
 			
 		End Function
 	End Structure

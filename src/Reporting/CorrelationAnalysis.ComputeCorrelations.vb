@@ -246,8 +246,8 @@ Partial Friend NotInheritable Class CorrelationAnalysis
       ArraySorter.ArgSortDoubles(N, Y, ISY)
 
       'POSITION OF EACH Y VALUE IN IRY
-      Dim Flag As Integer = 0
-      ArraySorter.ArgSortInts(Flag, N, ISY, IRY)
+      Dim SortDirection As Integer = 0
+      ArraySorter.ArgSortInts(SortDirection, N, ISY, IRY)
 
       SQDTA1 = 0
       SQDTA2 = 0

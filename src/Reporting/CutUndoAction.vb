@@ -79,14 +79,14 @@ Friend NotInheritable Class CutUndoAction
                 ProcDataHelpers.CopyRangeToClipboard(Me.sheet, Me.Ranges(0))
                 tmpExpression = Nothing
 
-                For num As Integer = 1 To selectionRange.RowCount
-                    For num2 As Integer = 1 To selectionRange.ColumnCount
+                For rowOffset As Integer = 1 To selectionRange.RowCount
+                    For columnOffset As Integer = 1 To selectionRange.ColumnCount
                         Me.sheet.SetValue(
-                            selectionRange.Row + num - 1,
-                            selectionRange.Column + num2 - 1,
+                            selectionRange.Row + rowOffset - 1,
+                            selectionRange.Column + columnOffset - 1,
                             tmpExpression)
-                    Next num2
-                Next num
+                    Next columnOffset
+                Next rowOffset
             End If
             Me.isDone = True
             Return True

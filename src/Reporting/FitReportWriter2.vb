@@ -29,7 +29,7 @@ Partial Friend NotInheritable Class FitReportWriter2
 		Dim LastRsq As Double
 		Dim I As Integer
 		Dim JVrtn As Integer
-		Dim Num1 As Integer
+		Dim KeptCount As Integer
 		Dim SSE As Double
 		Dim Slw() As Double
 		Dim YH2 As Double
@@ -175,19 +175,19 @@ Partial Friend NotInheritable Class FitReportWriter2
 					End With
 
 					Fit2Mdls(I).FPTs = CType(Fit2Mdls_HP(I).FPT.Clone(), RegressionModule.FnPlotParmsType)
-					Num1 = 0
+					KeptCount = 0
 					ReDim Slw(Fit2Mdls(I).FPT.NumObs)
 					For Fit2Mdls(I).Row1 = 1 To Fit2Mdls(I).FPT.NumObs
 						ComputeRatios(Fit2Mdls(I).XRaw(Fit2Mdls(I).Row1), 50.0#, Fit2Mdls(I), Yh, RsdRaw, SlopePctErr)
 						' -1.7E+308 marks a missing value. Rows with a missing Y or residual, or a
 						' non-positive SlopePctErr, are skipped, which also keeps the division
-						' below from using zero. Num1 counts only the kept rows, so only
+						' below from using zero. KeptCount counts only the kept rows, so only
 						' Slw(1..Num1) is filled and passed on.
 						YH2 = -1.7E+308
 						If (Fit2Mdls(I).YTran(Fit2Mdls(I).Row1) <> -1.7E+308) And (RsdRaw <> -1.7E+308) And (SlopePctErr > 0.0#) Then
 							YH2 = Fit2Mdls(I).YTran(Fit2Mdls(I).Row1) - RsdRaw
-							Num1 = Num1 + 1
-							Slw(Num1) = YH2 / SlopePctErr
+							KeptCount = KeptCount + 1
+							Slw(KeptCount) = YH2 / SlopePctErr
 						End If
 					Next
 					SSE = -1.7E+308
@@ -195,7 +195,7 @@ Partial Friend NotInheritable Class FitReportWriter2
 					' still reads as missing.
 					Fit2Mdls(I).SWilkProb = -1.7E+308
 					JVrtn = 0
-					ShapiroWilk.Shapiro_WilkArea(Num1, Slw, SSE, Fit2Mdls(I).SWilkProb, JVrtn)
+					ShapiroWilk.Shapiro_WilkArea(KeptCount, Slw, SSE, Fit2Mdls(I).SWilkProb, JVrtn)
 				Next I
 			Case 1, 2                  ' Fractional Poly fitting methods
 				' There is a single model at index 0. NumOK stays 0, so everything after the

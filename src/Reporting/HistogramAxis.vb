@@ -597,9 +597,9 @@ Partial Module HistogramAxis
     End Sub
 
 
-    Public Sub AssignNonEmptyText(ByVal flag As Integer, ByVal text As String, ByRef target As String)
-        ' target changes only when flag is 1 and text is non-empty; otherwise it keeps its value.
-        If (flag = 1) Then
+    Public Sub AssignNonEmptyText(ByVal plotSubType As Integer, ByVal text As String, ByRef target As String)
+        ' target changes only when plotSubType is 1 and text is non-empty; otherwise it keeps its value.
+        If (plotSubType = 1) Then
             If (text <> Nothing) Then
                 If (text.Length > 0) Then target = text
             End If

@@ -158,7 +158,7 @@ ResourceParser.BuildLengthIndex()
 GlobalSettings.RowCount = 1
 End If
 End Sub
-Public Sub SplitSegments(ByRef text As String, ByRef count As Integer, ByRef segments() As String, ByRef flag As Integer, ByRef message As String)
+Public Sub SplitSegments(ByRef text As String, ByRef count As Integer, ByRef segments() As String, ByRef foundSegment As Integer, ByRef message As String)
 Dim endPos As Integer
 Dim startPos As Integer
 Dim placeholder As String
@@ -168,7 +168,7 @@ startPos = InStr(text, StringTable.ReadString(388185))
 endPos = InStr(startPos + 1, text, StringTable.ReadString(388185))
 If endPos = 0 Then message = StringTable.ReadString(1421740) : Exit Sub
 count = count + 1
-flag = 1
+foundSegment = 1
 ' Segments use indexes 1 to count; index 0 stays unused.
 ReDim Preserve segments(count)
 segments(count) = Mid(text, startPos, endPos - startPos + 1)
