@@ -86,9 +86,7 @@ Partial Module AutoReportModule
     End Sub
 
     Public Function BuildPageLabel() As String
-        Dim label As String = "<file id=""P:\" & CStr(GlobalSettings.ChartScale) & """>"
-
-        Return label
+        Return "<file id=""P:\" & CStr(GlobalSettings.ChartScale) & """>"
     End Function
 
     Public Sub WriteStyledRow(ByVal values() As Object, ByVal formats() As Reporting2.TextFormat, ByVal style As Reporting2.HeType)

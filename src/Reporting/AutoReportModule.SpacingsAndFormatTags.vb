@@ -336,7 +336,6 @@ Partial Module AutoReportModule
 	End Function
 
 	Public Function ContainsTag(ByVal Tag As String, ByVal Key As String) As Boolean
-		Dim Found As Boolean = False
 		Dim Value As String = ""
 		' When the tag has a separator, only the part before it is searched.
 		If InStr(Tag, StringTable.ReadString(261249)) > 0 Then
@@ -345,8 +344,7 @@ Partial Module AutoReportModule
 			Value = Tag
 		End If
 		' This is a case-insensitive substring test, so a key also matches inside a longer word.
-		Found = InStr(UCase(Value), UCase(Key)) > 0
-		Return Found
+		Return InStr(UCase(Value), UCase(Key)) > 0
 	End Function
 
 	Public Sub ApplyFormatTags(ByRef Text As Object, ByRef Tag As String, ByRef HeRec As Reporting2.HeType, Optional ByVal IncludeColumns As Boolean = False)

@@ -13,7 +13,7 @@ Partial Module AxisLabelRenderer
         Friend Function Clone() As Object Implements ICloneable.Clone
             ' Both variables are ProbPlotType. The new structure starts with every field at its
             ' default, so any field not assigned below stays Nothing or zero in the copy.
-            Dim RetVal, NewProbPlotType As ProbPlotType
+            Dim NewProbPlotType As ProbPlotType
             Dim Limit As Integer
             Dim j1, i, j As Integer
             NewProbPlotType.Version = Me.Version
@@ -116,8 +116,7 @@ Partial Module AxisLabelRenderer
             NewProbPlotType.Xfactor = Me.Xfactor
             NewProbPlotType.Yfactor = Me.Yfactor
             NewProbPlotType.ProbPlotSubType = Me.ProbPlotSubType
-            RetVal = NewProbPlotType
-            Return RetVal
+            Return NewProbPlotType
         End Function
     End Structure
 #End Region

@@ -51,8 +51,7 @@ Partial Module AxisLabelRenderer
 
     Public Function ScaledQuantile(ByVal Distribution As Integer, ByVal Percent As Double, ByVal Shape As Double) As Double
         ' Percent is on a 0 to 100 scale, so 25 is passed on as 0.25.
-        ScaledQuantile = DistributionFunctions.ApplyDistributionTransform(Distribution, Percent / 100.0, Shape)
-        Return ScaledQuantile
+        Return DistributionFunctions.ApplyDistributionTransform(Distribution, Percent / 100.0, Shape)
     End Function
 
     Public Function ReversePercentile(ByVal Percent As Double) As Double

@@ -894,8 +894,7 @@ Module AxisScaling
     Public Function LogBase(ByVal value As Double, ByVal base As Double) As Double
         Dim result As Double
         If value > 0 And base > 0 Then
-            Dim logValue As Double = System.Math.Log(value) / System.Math.Log(base)
-            Return logValue
+            Return System.Math.Log(value) / System.Math.Log(base)
         End If
         Return result
     End Function

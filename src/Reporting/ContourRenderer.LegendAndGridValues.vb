@@ -401,7 +401,6 @@ Partial Module ContourRenderer
         Dim lowerIndex As Integer
         Dim lastIndex As Integer
         Dim stopIndex As Integer
-        Dim result As Color
         Dim upperIndex As Integer
         Dim fraction As Double
 
@@ -445,8 +444,7 @@ Partial Module ContourRenderer
         ' With stops at 0.2 and 0.6 and position 0.3, fraction is 0.25.
         fraction = (position - blend.Positions(lowerIndex)) / (blend.Positions(upperIndex) - blend.Positions(lowerIndex))
 
-        result = BlendColors(blend.Colors(lowerIndex), blend.Colors(upperIndex), fraction)
-        Return result
+        Return BlendColors(blend.Colors(lowerIndex), blend.Colors(upperIndex), fraction)
 
     End Function
 

@@ -1831,9 +1831,7 @@ EvaluateGrid:
             End If
         End Sub
         Public Function RandomBetween(ByVal low As Double, ByVal high As Double) As Double
-            Dim value As Double
-            value = low + TextBuilder.NextDouble() * (high - low)
-            Return value
+            Return low + TextBuilder.NextDouble() * (high - low)
         End Function
         Public Sub FitSmoothingCurve(ByVal count As Integer, ByVal gridCount As Integer, ByVal fitType As Integer, ByVal xs() As Double, ByVal ys() As Double, ByRef gridX() As Double, ByRef gridY() As Double, ByRef errorCode As Integer)
 

@@ -412,7 +412,6 @@ Module DistributionModule
     ''' </summary>
     Function SampleRoundedCauchy(ByRef location As Double, ByRef scale As Double) As Integer
         Dim test As Double
-        Dim result As Integer
         Dim y As Double
         Dim z As Double
         Dim s As Double
@@ -432,8 +431,7 @@ Module DistributionModule
             Loop While (test > 0.5)
         End If
         z = location + scale * z
-        result = CInt(z)
-        Return result
+        Return CInt(z)
     End Function
     ''' <summary>
     ''' Fills result(1..count) by picking indexes 1..nMaster with replacement. The same pick indexes
@@ -659,13 +657,12 @@ Module DistributionModule
     ''' distribution function at one uniform.
     ''' </summary>
     Function SampleExtremeValue(ByRef mean As Double, ByRef sd As Double) As Double
-        Dim location, result, scale As Double
+        Dim location, scale As Double
         scale = sd * 0.77969801233676
         location = mean - 0.5772156649015329 * scale
         Dim u As Double
         u = TextBuilder.NextUniform()
-        result = location - scale * Log(-Log(u))
-        Return result
+        Return location - scale * Log(-Log(u))
     End Function
     Function SampleGumbelScaled(ByRef location As Double, ByRef scale As Double) As Double
         Dim result, u As Double
@@ -685,7 +682,7 @@ Module DistributionModule
     ''' exponential distance.
     ''' </summary>
     Function SampleLaplace(ByRef location As Double, ByRef scale As Double) As Double
-        Dim result, offset, value As Double
+        Dim offset, value As Double
         Dim sign As Double
         offset = TextBuilder.NextUniform() - 0.5
         sign = 1.0#
@@ -693,8 +690,7 @@ Module DistributionModule
             sign = -1.0#
         End If
         value = location - scale * sign * Log(1.0# - 2.0# * Abs(offset))
-        result = value
-        Return result
+        Return value
     End Function
     ''' <summary>
     ''' meanShift and sdFactor are the mean and standard deviation of term. Standardizing by them
@@ -820,7 +816,7 @@ Module DistributionModule
     ''' Example: weights 1 and 3 with draw 0.3 give index 2.
     ''' </summary>
     Function SampleWeightedIndex(ByRef count As Integer, ByRef weights() As Double) As Double
-        Dim result, cumulative, draw, total As Double
+        Dim cumulative, draw, total As Double
         Dim mm As Integer
         Dim picked As Integer
         total = 0.0#
@@ -840,8 +836,7 @@ Module DistributionModule
                 Exit For
             End If
         Next
-        result = picked
-        Return result
+        Return picked
     End Function
     ''' <summary>
     ''' Picks a component by cumulative Prob and samples each of its distributions times Coef. It

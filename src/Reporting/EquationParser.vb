@@ -985,7 +985,6 @@ Module EquationParser
 		Dim sideCount As Integer
 		Dim leftSide As String = ""
 		rightSide = ""
-		Dim result As String = ""
 		Dim pos, col As Integer
 
 		For pos = 1 To length
@@ -1027,8 +1026,7 @@ Module EquationParser
 				End If
 			End If
 		Next
-		result = leftSide & compareOp & rightSide
-		Return result
+		Return leftSide & compareOp & rightSide
 	End Function
 
 
@@ -1151,7 +1149,7 @@ Module EquationParser
 	Public Function SplitArguments(text As String, ByRef parts As String()) As Integer
 		Dim ch As String
 		Dim inParens, inQuotes As Boolean
-		Dim length, count, quoteDepth, parenDepth As Integer
+		Dim length, quoteDepth, parenDepth As Integer
 		Dim hasContent As Boolean
 		Dim marked As String = ""
 		Dim pos As Integer
@@ -1215,8 +1213,7 @@ Module EquationParser
 		' split at 478572.
 		ListSamples.RemoveAllOccurrences(marked, StringTable.ReadString(261249))
 		ListSamples.RemoveAllOccurrences(marked, StringTable.ReadString(388016))
-		count = SeriesModule.SplitByAnyChar(marked, StringTable.ReadString(478572), parts)
-		Return count
+		Return SeriesModule.SplitByAnyChar(marked, StringTable.ReadString(478572), parts)
 	End Function
 
 
