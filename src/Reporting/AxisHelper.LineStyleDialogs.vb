@@ -143,7 +143,7 @@ Partial Module AxisHelper
       Dim tmepLine As LineStructure
       ' The bitmap is 2 pixels smaller than the box each way. A box of 2 pixels or less gives a
       ' zero size, and the Bitmap constructor throws.
-      objBmp = New Bitmap(CInt(picX), CInt(picY))
+      objBmp = New Bitmap(picX, picY)
       tmepLine = GetHighlightedLine(lines)
       Dim g As System.Drawing.Graphics
       g = Graphics.FromImage(objBmp)
@@ -238,7 +238,7 @@ Partial Module AxisHelper
 
       Dim lines1 As LinePointsStructure
       Dim objBmp As System.Drawing.Bitmap
-      objBmp = New Bitmap(CInt(picX), CInt(picY))
+      objBmp = New Bitmap(picX, picY)
       Dim g As System.Drawing.Graphics
       g = Graphics.FromImage(objBmp)
       Try

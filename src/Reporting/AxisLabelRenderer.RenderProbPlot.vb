@@ -382,7 +382,7 @@ Partial Module AxisLabelRenderer
                     Next i
 
                     ' Group legend visibility is set only when plots are not individual.
-                    Call LegendLayout.UpdateGroupLegendVisibility((Prob.PlotData.NumGroups), CBool(OutOfRange), Prob.Legend)
+                    Call LegendLayout.UpdateGroupLegendVisibility((Prob.PlotData.NumGroups), OutOfRange, Prob.Legend)
 
                 End If
 

@@ -23,7 +23,7 @@ Partial Friend NotInheritable Class FitReportWriter
 
         ' BuildSequence returns the number of values it stored in fit.XVals, starting at index 1.
         ' A result of 0 skips the copy below, which leaves fit.BT.XVals untouched.
-        fit.NXVals = SeriesModule.BuildSequence((0), CType(Format(panelObjs(61).V(0)), String), fit.XVals, -1.7E+308, 1.7E+308)
+        fit.NXVals = SeriesModule.BuildSequence((0), Format(panelObjs(61).V(0)), fit.XVals, -1.7E+308, 1.7E+308)
         If fit.NXVals > 0 Then
             fit.BT.NXVals = fit.NXVals
             ' The bootstrap copy is also 1-based. ReDim(NXVals) makes slots 0 to NXVals.
@@ -276,7 +276,7 @@ Partial Friend NotInheritable Class FitReportWriter
         fit.Alpha = SpecialFunctions.ToDouble2(panelObjs(20).V(0))
         ' For example, an Alpha of 0.05 gives 95 before formatting. The suffix string is then
         ' appended.
-        fit.CLAlpha = CType(Format(100.0 * (1.0 - fit.Alpha), StringTable.ReadString(921559)), String) & StringTable.ReadString(29421)
+        fit.CLAlpha = Format(100.0 * (1.0 - fit.Alpha), StringTable.ReadString(921559)) & StringTable.ReadString(29421)
 
         fit.ShowFuncPlotRaw = panelObjs(25).V(0)
         fit.ShowCumFuncPlotRaw = panelObjs(79).V(0)
@@ -324,7 +324,7 @@ Partial Friend NotInheritable Class FitReportWriter
                 .CL_Type = panelObjs(72).V(0)
                 ' The confidence levels are limited to 0.5 to 0.99999999. Their count goes to
                 ' NAlphas, and the values are stored from index 1.
-                .NAlphas = SeriesModule.BuildSequence((0), CType(Format(panelObjs(70).V(0)), String), .Alpha, 0.5, 0.99999999)
+                .NAlphas = SeriesModule.BuildSequence((0), Format(panelObjs(70).V(0)), .Alpha, 0.5, 0.99999999)
             End If
         End With
     End Sub
