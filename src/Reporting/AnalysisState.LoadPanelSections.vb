@@ -42,11 +42,11 @@ Partial Friend NotInheritable Class AnalysisState
 		If PanelObjects(34).V(0) = 1 Or PanelObjects(35).V(0) = 1 Then
 			_dataSet.Retention = 2
 		End If
-		_dataSet.Flag = PanelObjects(26).V(0) + PanelObjects(27).V(0) + PanelObjects(28).V(0) + PanelObjects(29).V(0)
-		_dataSet.Flag = _dataSet.Flag + PanelObjects(32).V(0) + PanelObjects(33).V(0) + PanelObjects(34).V(0) + PanelObjects(35).V(0)
-		_dataSet.Flag = _dataSet.Flag + PanelObjects(36).V(0) + PanelObjects(37).V(0) + PanelObjects(16).V(0) + PanelObjects(48).V(0)
-		_dataSet.Flag = _dataSet.Flag + PanelObjects(171).V(0) + PanelObjects(172).V(0) + PanelObjects(173).V(0) + PanelObjects(174).V(0)
-		_dataSet.Flag = _dataSet.Flag + PanelObjects(176).V(0) + PanelObjects(175).V(0)
+		_dataSet.ResidualsNeeded = PanelObjects(26).V(0) + PanelObjects(27).V(0) + PanelObjects(28).V(0) + PanelObjects(29).V(0)
+		_dataSet.ResidualsNeeded = _dataSet.ResidualsNeeded + PanelObjects(32).V(0) + PanelObjects(33).V(0) + PanelObjects(34).V(0) + PanelObjects(35).V(0)
+		_dataSet.ResidualsNeeded = _dataSet.ResidualsNeeded + PanelObjects(36).V(0) + PanelObjects(37).V(0) + PanelObjects(16).V(0) + PanelObjects(48).V(0)
+		_dataSet.ResidualsNeeded = _dataSet.ResidualsNeeded + PanelObjects(171).V(0) + PanelObjects(172).V(0) + PanelObjects(173).V(0) + PanelObjects(174).V(0)
+		_dataSet.ResidualsNeeded = _dataSet.ResidualsNeeded + PanelObjects(176).V(0) + PanelObjects(175).V(0)
 		_dataSet.Checkpoint = PanelObjects(173).V(0) + _dataSet.Checkpoint
 		' Retention 1 from 175 never overwrites a 2 set above, while the 176 check below can
 		' overwrite a 1.
@@ -58,8 +58,8 @@ Partial Friend NotInheritable Class AnalysisState
 		If PanelObjects(176).V(0) = 1 Then
 			_dataSet.Retention = 2
 		End If
-		' Any non-zero option among the summed panel values collapses Flag to 1.
-		If _dataSet.Flag <> 0 Then _dataSet.Flag = 1
+		' Any non-zero option among the summed panel values collapses ResidualsNeeded to 1.
+		If _dataSet.ResidualsNeeded <> 0 Then _dataSet.ResidualsNeeded = 1
 		If _dataSet.Checkpoint = 0 Then
 			_dataSet.Priority = 1
 		Else

@@ -66,10 +66,10 @@ Partial Friend NotInheritable Class CoxAnalysis
 
         ' The twelve panel values are summed over these three lines and then reduced to a 0/1
         ' flag.
-        Dataset.Flag = CInt(PanelObjects(26).V(0) + PanelObjects(27).V(0) + PanelObjects(28).V(0) + PanelObjects(29).V(0))
-        Dataset.Flag = CInt(Dataset.Flag + PanelObjects(32).V(0) + PanelObjects(33).V(0) + PanelObjects(34).V(0) + PanelObjects(35).V(0))
-        Dataset.Flag = CInt(Dataset.Flag + PanelObjects(36).V(0) + PanelObjects(37).V(0) + PanelObjects(16).V(0) + PanelObjects(48).V(0))
-        If Dataset.Flag <> 0 Then Dataset.Flag = 1
+        Dataset.ResidualsNeeded = CInt(PanelObjects(26).V(0) + PanelObjects(27).V(0) + PanelObjects(28).V(0) + PanelObjects(29).V(0))
+        Dataset.ResidualsNeeded = CInt(Dataset.ResidualsNeeded + PanelObjects(32).V(0) + PanelObjects(33).V(0) + PanelObjects(34).V(0) + PanelObjects(35).V(0))
+        Dataset.ResidualsNeeded = CInt(Dataset.ResidualsNeeded + PanelObjects(36).V(0) + PanelObjects(37).V(0) + PanelObjects(16).V(0) + PanelObjects(48).V(0))
+        If Dataset.ResidualsNeeded <> 0 Then Dataset.ResidualsNeeded = 1
 
         If Dataset.Checkpoint = 0 Then
             Dataset.Priority = 1

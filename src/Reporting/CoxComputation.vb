@@ -6,7 +6,7 @@ Namespace Reporting
         Public Sub ComputeResiduals(ByRef Mc As CoxModels.AnalysisData, ByRef CData() As CoxModels.CoxRegDataType, ByRef Md As CoxModels.CoxModelType, ByRef Fs As ZENDEZO.PanelFrm)
 
             ' If there are no residuals, simply return
-            If (Mc.Flag = 0) Then Return
+            If (Mc.ResidualsNeeded = 0) Then Return
 
             ' Locals
             Dim H As Double

@@ -232,7 +232,7 @@ Module CoxModels
         Public Shift As Integer
         Public Threshold As Integer
         Public Scale As Double
-        Public Flag As Integer
+        Public ResidualsNeeded As Integer
         Public Priority As Integer
         Public Retention As Integer
         Public Checkpoint As Integer

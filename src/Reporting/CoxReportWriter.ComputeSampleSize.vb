@@ -71,24 +71,24 @@ Partial Friend NotInheritable Class CoxReportWriter
         End If
 
 
-        ' Flag sums every option that produces residual or diagnostic output, and any nonzero
+        ' ResidualsNeeded sums every option that produces residual or diagnostic output, and any nonzero
         ' total is normalized to 1 further down.
-        _parameters.Flag = _panelObjects(26).V(0) _
+        _parameters.ResidualsNeeded = _panelObjects(26).V(0) _
              + _panelObjects(27).V(0) + _panelObjects(28).V(0) + _panelObjects(29).V(0)
 
-        _parameters.Flag += _panelObjects(32).V(0) + _panelObjects(33).V(0) _
+        _parameters.ResidualsNeeded += _panelObjects(32).V(0) + _panelObjects(33).V(0) _
              + _panelObjects(34).V(0) + _panelObjects(35).V(0)
 
-        _parameters.Flag += _panelObjects(36).V(0) _
+        _parameters.ResidualsNeeded += _panelObjects(36).V(0) _
               + _panelObjects(37).V(0) _
              + _panelObjects(16).V(0) + _panelObjects(48).V(0)
 
-        _parameters.Flag += _panelObjects(171).V(0) _
+        _parameters.ResidualsNeeded += _panelObjects(171).V(0) _
             + _panelObjects(172).V(0) _
              + _panelObjects(173).V(0) _
             + _panelObjects(174).V(0)
 
-        _parameters.Flag += _panelObjects(176).V(0) _
+        _parameters.ResidualsNeeded += _panelObjects(176).V(0) _
             + _panelObjects(175).V(0)
 
         ' Checkpoint is the sum of the absolute values of options 32, 29 and 173. Priority becomes
@@ -107,8 +107,8 @@ Partial Friend NotInheritable Class CoxReportWriter
         End If
 
 
-        If _parameters.Flag <> 0 Then _
-             _parameters.Flag = 1
+        If _parameters.ResidualsNeeded <> 0 Then _
+             _parameters.ResidualsNeeded = 1
 
 
         If _parameters.Checkpoint = 0 Then
