@@ -94,24 +94,24 @@ Partial Friend NotInheritable Class AnalysisEngine
             If Data.Height > 0 Then
                 ' Solve only when a later step that is enabled may use the solution: estimates,
                 ' plots or the extra report.
-                If Opt6 <> 0 Or Opt2 <> 0 Or Stats.ExtraReport <> 0 Then SolveLinearSystem()
+                If EstimatesWanted <> 0 Or PlotsWanted <> 0 Or Stats.ExtraReport <> 0 Then SolveLinearSystem()
                 ChartHelpers.PollForCancel()
-                If Opt2 <> 0 Then PlotResults()
+                If PlotsWanted <> 0 Then PlotResults()
                 ChartHelpers.PollForCancel()
                 If TitlesWritten = 0 Then SetTitles()
                 ChartHelpers.PollForCancel()
                 HeSetting.Ptt.Line1b = ProcDataHelpers.GetVarDisplayName(Responses(ResponseIndex), Temp, 0)
                 ChartHelpers.PollForCancel()
-                If Opt1 <> 0 Then BuildReport()
+                If ReportWanted <> 0 Then BuildReport()
                 ChartHelpers.PollForCancel()
-                ' Guard against division by zero. For example, Result 12 and Width 4 give 3.
-                If Data.Width > 0 Then MissingValue = Result / Data.Width _
-                         Else MissingValue = 0
+                ' Guard against division by zero. For example, ErrorSS 12 and Width 4 give 3.
+                If Data.Width > 0 Then ErrorMeanSquare = ErrorSS / Data.Width _
+                         Else ErrorMeanSquare = 0
                 WriteResults()
                 ChartHelpers.PollForCancel()
-                If Opt6 <> 0 Then WriteEstimates()
+                If EstimatesWanted <> 0 Then WriteEstimates()
                 ChartHelpers.PollForCancel()
-                If Opt2 <> 0 Then
+                If PlotsWanted <> 0 Then
                     ' The captions are appended after the footer entries. For example, with Mark 5
                     ' and Chain 3, ColSlot is 8 and captions 1–3 go to Headers(6) through
                     ' Headers(8). ReDim Preserve makes a new array, so Footers keeps its size.

@@ -52,12 +52,12 @@ Partial Friend NotInheritable Class AnalysisEngine
             Stats.RowLabelMode = 0
         End If
         PlotBuilder.VertAxisScaling = PanelObjects(128).V(0)
-        Opt1 = PanelObjects(77).V(0)
-        Opt2 = PanelObjects(81).V(0)
+        ReportWanted = PanelObjects(77).V(0)
+        PlotsWanted = PanelObjects(81).V(0)
         Opt3 = PanelObjects(93).V(0)
         ShowDebug = PanelObjects(78).V(0)
         ShowNotes = PanelObjects(110).V(0)
-        Opt6 = PanelObjects(80).V(0)
+        EstimatesWanted = PanelObjects(80).V(0)
         PlotBuilder.ConnectPoints = PanelObjects(129).V(0)
         Opt4 = PanelObjects(133).V(0)
         TotalRows = ProcDataHelpers.GetNonEmptyRowCount()

@@ -165,7 +165,7 @@ Namespace Reporting
 
             ReDim Levels2(11), Reverse(11)
 
-            Result = 0.0#
+            ErrorSS = 0.0#
             LastValue = 0.0#
         End Sub
 

@@ -477,9 +477,9 @@ Namespace Reporting
             ' With more than one group the result is the error value from the cell-mean section.
             ' Otherwise it is the fully pivoted response corner.
             If GroupCount > 1 Then
-                Result = Residuals(ColumnLast)
+                ErrorSS = Residuals(ColumnLast)
             Else
-                Result = MatrixC(RowFinal, ColFinal)
+                ErrorSS = MatrixC(RowFinal, ColFinal)
             End If
         End Sub
 

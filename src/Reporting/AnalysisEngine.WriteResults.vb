@@ -43,7 +43,7 @@ Partial Friend NotInheritable Class AnalysisEngine
             Buffer(3) = ListSamples.FormatNumberValue(Coefficients(ColumnPos), Format.SD)
             Value = Coefficients(ColumnPos)
             Buffer(4) = ListSamples.FormatNumberValue(Value, Format.SD)
-            Scale = MissingValue
+            Scale = ErrorMeanSquare
             Total = Data.Width
             ' With zero error degrees of freedom the scale is forced to 0, which skips the F-test
             ' and leaves the F, probability and power cells empty.
@@ -108,7 +108,7 @@ Partial Friend NotInheritable Class AnalysisEngine
                     ' with Counts degrees of freedom.
                     If Links(ColumnPos) > 0 Then
                         If Links(ColumnPos) = ColumnLast Then
-                            Scale = MissingValue
+                            Scale = ErrorMeanSquare
                             Total = Data.Width
                             If Total = 0 Then
                                 Scale = 0
@@ -154,10 +154,10 @@ Partial Friend NotInheritable Class AnalysisEngine
         ReDim Buffer(4)
         Buffer(1) = ErrorTexts(40)
         Buffer(2) = Data.Width
-        Buffer(3) = ListSamples.FormatNumberValue(Result, Format.SD)
+        Buffer(3) = ListSamples.FormatNumberValue(ErrorSS, Format.SD)
         ' The error mean square is shown only when there are error degrees of freedom.
         If Data.Width > 0 Then
-            Buffer(4) = MissingValue
+            Buffer(4) = ErrorMeanSquare
         End If
         If ShowDebug <> 0 Then
             AutoReportModule.AppendValues(Buffer(1), 0, Buffer(2), 0, Buffer(3), PrintMode, Buffer(4), PrintMode, HeSetting, "", 0)

@@ -181,11 +181,11 @@ Partial Friend NotInheritable Class AnalysisEngine
 	Private ColSlot As Integer 'Grouping Variable (0=NO,1-3=YES
 	Private Mark As Integer 'Group Variable Column Number
 	Private Chain As Integer 'Last Group Increment Flag
-    Private MissingValue As Double 'Two Sided Tolerance Limit K Value.
-    Private Result As Double 'One Sided Tolerance Limit K Value.
-    Private Opt1 As Integer 'Counter Used When Printing Predicted Values
-    Private Opt2 As Integer 'Counter Used When Printing Predicted Values
-    Private Opt6 As Integer 'Outlier Y Line Width
+    Private ErrorMeanSquare As Double 'Error mean square: ErrorSS over the error degrees of freedom.
+    Private ErrorSS As Double 'Error sum of squares.
+    Private ReportWanted As Integer 'Panel object 77: nonzero writes the report.
+    Private PlotsWanted As Integer 'Panel object 81: nonzero makes the plots.
+    Private EstimatesWanted As Integer 'Panel object 80: nonzero writes the estimates.
 	Private ColumnLast As Integer 'Outlier X Line Width
 	Private Tally As Integer 'Line Width
     Private Opt4 As Integer 'Counter
