@@ -278,7 +278,7 @@ Namespace Reporting
                 End If
             Next
             AxisSetup.RowsUsed = Outline
-            Depth = _sampleSize - 1
+            CoefficientCount = _sampleSize - 1
             MatrixPrintHelpers.CopyRowsThresholded(1, Strike, 1, Underline, Matrix2, CovarianceMatrix, 1)
             Height = 0
             StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, StringTable.ReadString(920778))

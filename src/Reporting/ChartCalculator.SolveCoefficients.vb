@@ -4,30 +4,30 @@ Namespace Reporting
 #Region "procedures"
 
         Private Sub SolveCoefficients()
-            ReDim Column2(Depth)
+            ReDim Column2(CoefficientCount)
             Column2(0) = Exponents(_sampleSize)
 
             ChartHelpers.PollForCancel()
 
             'Back substitute.
-            For Brightness = Depth To 1 Step -1
+            For Brightness = CoefficientCount To 1 Step -1
                 If (Brightness Mod 10 = 0) Then
                     StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, StringTable.ReadString(921051) & CStr(Brightness))
                 End If
-                MatrixPrintHelpers.MapTriangularIndex(Brightness, Brightness, Level, Alignment)
+                MatrixPrintHelpers.MapTriangularIndex(Brightness, Brightness, PivotRecord, PivotPosition)
                 Column2(Brightness) = 0.0#
                 ' A pivot at or below ChartScale leaves the coefficient at zero, so that column
                 ' also drops out of every lower row.
-                If (Matrix(Level, Alignment) <= GlobalSettings.ChartScale) Then
-                    Matrix(Level, Alignment) = 0.0#
+                If (Matrix(PivotRecord, PivotPosition) <= GlobalSettings.ChartScale) Then
+                    Matrix(PivotRecord, PivotPosition) = 0.0#
                 Else
-                    MatrixPrintHelpers.MapTriangularIndex(_sampleSize, Brightness, Mode, Flag)
-                    Column2(Brightness) = Matrix(Mode, Flag) / Matrix(Level, Alignment)
-                    If (Brightness <> Depth) Then
-                        Handle = Brightness + 1
-                        For InnerIndex = Handle To Depth
-                            MatrixPrintHelpers.MapTriangularIndex(InnerIndex, Brightness, EliminateRow, EliminateColumn)
-                            Column2(Brightness) = Column2(Brightness) - Column2(InnerIndex) * Matrix(EliminateRow, EliminateColumn) / Matrix(Level, Alignment)
+                    MatrixPrintHelpers.MapTriangularIndex(_sampleSize, Brightness, RhsRecord, RhsPosition)
+                    Column2(Brightness) = Matrix(RhsRecord, RhsPosition) / Matrix(PivotRecord, PivotPosition)
+                    If (Brightness <> CoefficientCount) Then
+                        NextCoefficient = Brightness + 1
+                        For InnerIndex = NextCoefficient To CoefficientCount
+                            MatrixPrintHelpers.MapTriangularIndex(InnerIndex, Brightness, CellRecord, CellPosition)
+                            Column2(Brightness) = Column2(Brightness) - Column2(InnerIndex) * Matrix(CellRecord, CellPosition) / Matrix(PivotRecord, PivotPosition)
                         Next InnerIndex
                     End If
                 End If
@@ -35,9 +35,9 @@ Namespace Reporting
 
             ChartHelpers.PollForCancel()
 
-            For Brightness = 1 To Depth
-                MatrixPrintHelpers.MapTriangularIndex(_sampleSize, Brightness, Mode, Flag)
-                Column2(Brightness) = Matrix(Mode, Flag)
+            For Brightness = 1 To CoefficientCount
+                MatrixPrintHelpers.MapTriangularIndex(_sampleSize, Brightness, RhsRecord, RhsPosition)
+                Column2(Brightness) = Matrix(RhsRecord, RhsPosition)
                 ' Example: Exponents(_sampleSize) 10 with one term of coefficient 2 and
                 ' Exponents(1) 3 gives an intercept of 4.
                 Column2(0) = Column2(0) - Column2(Brightness) * Exponents(Brightness)
@@ -91,7 +91,7 @@ Namespace Reporting
                 ' The cell value is the intercept plus each coefficient times its contrast weight,
                 ' and zero weights are skipped.
                 Solution(Axis) = Column2(0)
-                For Category = 1 To Depth
+                For Category = 1 To CoefficientCount
                     If (_weights(Category) <> 0.0#) Then
                         Solution(Axis) = SpecialFunctions.PreciseSum(Solution(Axis), Column2(Category) * _weights(Category))
                     End If
@@ -107,7 +107,7 @@ Namespace Reporting
             ' Axis is reused here as an output, since its loop value is no longer needed.
             PatternTables.ComputeLinearSumFactors(AxisSetup, ColorIndices, Rank, Axis)
             Solution(0) = Column2(0)
-            For Category = 1 To Depth
+            For Category = 1 To CoefficientCount
                 If (_weights(Category) <> 0.0#) Then
                     Solution(0) = SpecialFunctions.PreciseSum(Solution(0), Column2(Category) * Exponents(Category))
                 End If

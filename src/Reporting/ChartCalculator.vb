@@ -59,13 +59,13 @@ Partial Friend NotInheritable Class ChartCalculator
     Dim Index As Integer '-Label Column #
     Dim BaseLimit As Integer '-Symbol Legend Token
     Dim Opacity As Integer '-Size Legend Token
-    Dim EliminateColumn As Integer '-size column
-    Dim EliminateRow As Integer '-symbol column
-    Dim Handle As Integer '-paint colors column
-    Dim Flag As Integer '-pattern column
-    Dim Mode As Integer '-apply config column
-    Dim Alignment As Integer '-vert line 1 column
-    Dim Level As Integer '-vert line 2 column
+    Dim CellPosition As Integer '-Position of an off-diagonal element in the stored triangle
+    Dim CellRecord As Integer '-Record of an off-diagonal element in the stored triangle
+    Dim NextCoefficient As Integer '-First coefficient after the one being solved
+    Dim RhsPosition As Integer '-Position of the right-hand-side element
+    Dim RhsRecord As Integer '-Record of the right-hand-side element
+    Dim PivotPosition As Integer '-Position of the pivot element
+    Dim PivotRecord As Integer '-Record of the pivot element
     Dim Group As Integer 'Data Informaiton checkbox
     Dim Threshold As Double '- Y Min 
     Dim Position As Integer '- Y Min Flag
@@ -88,7 +88,7 @@ Partial Friend NotInheritable Class ChartCalculator
     Dim Locked As Integer '-Major Ticks to Left Flag
     Dim Width As Integer '-Major Ticks to Right Flag
     Dim Height As Integer '-Y Line Style
-    Dim Depth As Integer '-Style
+    Dim CoefficientCount As Integer '-Number of coefficients solved for (_sampleSize - 1)
     Dim Priority As Integer '-Minor Ticks Flag
     Dim Version As Integer '-X Line Styles
     Dim Kind As Integer '-Grid (for resetting)
