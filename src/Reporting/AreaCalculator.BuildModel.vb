@@ -378,8 +378,8 @@ Namespace Reporting
             ' the end.
             Multiplier = 0
             If PanelObjects(50).V(0) = 1 Then
-                For Stride = 1 To _subModel.NumActiveXs
-                    PrimaryCell.Survivors = _subModel.IXD(Stride)
+                For ActiveXIndex = 1 To _subModel.NumActiveXs
+                    PrimaryCell.Survivors = _subModel.IXD(ActiveXIndex)
                     ' Index 1 is skipped when the model has an intercept (Intercept 1).
                     If Not (PrimaryCell.Model.Intercept = 1 And PrimaryCell.Survivors = 1) Then
                         ' Checks for cancellation before each plot, not only once per loop.
@@ -392,8 +392,8 @@ Namespace Reporting
             If PanelObjects(47).V(0) = 1 Then
                 StyleMapper.AppendLine(Panel.RichTextBox_Notes, StringTable.ReadString(1192518))
                 PrimaryCell.Revision = 0
-                For Stride = 1 To _subModel.NumActiveXs
-                    PrimaryCell.Survivors = _subModel.IXD(Stride)
+                For ActiveXIndex = 1 To _subModel.NumActiveXs
+                    PrimaryCell.Survivors = _subModel.IXD(ActiveXIndex)
                     If Not (PrimaryCell.Model.Intercept = 1 And PrimaryCell.Survivors = 1) Then
                         ChartHelpers.PollForCancel()
                         PlotVariable(PrimaryCell.Survivors, 0, 108, 109, 9)
@@ -404,8 +404,8 @@ Namespace Reporting
             If PanelObjects(51).V(0) = 1 Then
                 StyleMapper.AppendLine(Panel.RichTextBox_Notes, StringTable.ReadString(1192571))
                 PrimaryCell.Revision = 1
-                For Stride = 1 To _subModel.NumActiveXs
-                    PrimaryCell.Survivors = _subModel.IXD(Stride)
+                For ActiveXIndex = 1 To _subModel.NumActiveXs
+                    PrimaryCell.Survivors = _subModel.IXD(ActiveXIndex)
                     If Not (PrimaryCell.Model.Intercept = 1 And PrimaryCell.Survivors = 1) Then
                         ChartHelpers.PollForCancel()
                         PlotVariable(PrimaryCell.Survivors, 1, 108, 109, 9)
@@ -416,8 +416,8 @@ Namespace Reporting
             If PanelObjects(52).V(0) = 1 Then
                 PrimaryCell.Revision = 2
                 StyleMapper.AppendLine(Panel.RichTextBox_Notes, StringTable.ReadString(1192642))
-                For Stride = 1 To _subModel.NumActiveXs
-                    PrimaryCell.Survivors = _subModel.IXD(Stride)
+                For ActiveXIndex = 1 To _subModel.NumActiveXs
+                    PrimaryCell.Survivors = _subModel.IXD(ActiveXIndex)
                     If Not (PrimaryCell.Model.Intercept = 1 And PrimaryCell.Survivors = 1) Then
                         ChartHelpers.PollForCancel()
                         PlotVariable(PrimaryCell.Survivors, 2, 108, 109, 9)

@@ -47,11 +47,11 @@ Namespace Reporting
                     AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1200091), 0, ElementKind)
                 Case 8
                     ' Only this title adds the extra suffix, and only when Slot is not 1.
-                    AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1200124) & PrimaryCell.Model.VLab(PrimaryCell.ResponseIndex) & StringTable.ReadString(566560) & PrimaryCell.Model.Cat(0).C(Flags) & If(Slot = 1, "", StringTable.ReadString(295487)), 0, ElementKind)
+                    AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1200124) & PrimaryCell.Model.VLab(PrimaryCell.ResponseIndex) & StringTable.ReadString(566560) & PrimaryCell.Model.Cat(0).C(CategoryIndex) & If(Slot = 1, "", StringTable.ReadString(295487)), 0, ElementKind)
                 Case 9
-                    AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1200163) & PrimaryCell.Model.VLab(PrimaryCell.ResponseIndex) & StringTable.ReadString(566560) & PrimaryCell.Model.Cat(0).C(Flags), 0, ElementKind)
+                    AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1200163) & PrimaryCell.Model.VLab(PrimaryCell.ResponseIndex) & StringTable.ReadString(566560) & PrimaryCell.Model.Cat(0).C(CategoryIndex), 0, ElementKind)
                 Case 10
-                    AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1200230) & PrimaryCell.Model.VLab(PrimaryCell.ResponseIndex) & StringTable.ReadString(566560) & PrimaryCell.Model.Cat(0).C(Flags), 0, ElementKind)
+                    AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1200230) & PrimaryCell.Model.VLab(PrimaryCell.ResponseIndex) & StringTable.ReadString(566560) & PrimaryCell.Model.Cat(0).C(CategoryIndex), 0, ElementKind)
                 Case 14
                     AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1200295), 0, ElementKind)
                 Case 15
@@ -94,12 +94,12 @@ Namespace Reporting
                     Snapshot(2) = StringTable.ReadString(830486)
                     Results(2) = PrimaryCell.Model.VLab(PrimaryCell.ResponseIndex)
                     ' Starting at 2 makes the first loop value land in column 3, because columns 1
-                    ' and 2 hold the row labels. The arrays end at index 7, so Depth To Iteration
+                    ' and 2 hold the row labels. The arrays end at index 7, so FirstCategory To LastCategory
                     ' may span at most five values before IndexOutOfRangeException. If it spans
-                    ' fewer, the trailing columns stay Nothing. If Depth > Iteration, the loop is
+                    ' fewer, the trailing columns stay Nothing. If FirstCategory > LastCategory, the loop is
                     ' skipped and only the label columns are filled.
                     SampleSize = 2
-                    For ColumnCount = Depth To Iteration
+                    For ColumnCount = FirstCategory To LastCategory
                         SampleSize = SampleSize + 1
                         Extras(SampleSize) = ""
                         ' This splits model types 4–6 from 14–16, which share this layout but take
@@ -150,11 +150,11 @@ Namespace Reporting
                     Snapshot(2) = StringTable.ReadString(830486)
                     Results(2) = PrimaryCell.Model.VLab(PrimaryCell.ResponseIndex)
                     ' Starting at 1 and stepping by 2 puts names in columns 3, 5 and 7, leaving 4,
-                    ' 6 and 8 blank for each one's paired column. With Tally = 1 and Kind = 3 the
+                    ' 6 and 8 blank for each one's paired column. With FirstVar = 1 and LastVar = 3 the
                     ' indexes are 3, 5 and 7. A fourth pass would reach index 9 and throw
                     ' IndexOutOfRangeException, so the range can span at most three values.
                     SampleSize = 1
-                    For ColumnCount = Tally To Kind
+                    For ColumnCount = FirstVar To LastVar
                         SampleSize = SampleSize + 2
                         Extras(SampleSize) = ""
                         Arguments(SampleSize) = ""

@@ -4,15 +4,15 @@ Namespace Reporting
     Friend NotInheritable Partial Class AreaCalculator
 
         Private Sub PaginateRows()
-            Group = 5
+            CategoriesPerBlock = 5
             Slot = 1
             ' Splits the rows into blocks of five, with the last block cut short. With Severity
             ' 12: 1-5, 6-10, 11-12.
-            For Flags = 1 To PrimaryCell.Severity Step Group
-                Depth = Flags
-                Iteration = Depth + Group - 1
-                If Iteration > PrimaryCell.Severity Then
-                    Iteration = PrimaryCell.Severity
+            For CategoryIndex = 1 To PrimaryCell.Severity Step CategoriesPerBlock
+                FirstCategory = CategoryIndex
+                LastCategory = FirstCategory + CategoriesPerBlock - 1
+                If LastCategory > PrimaryCell.Severity Then
+                    LastCategory = PrimaryCell.Severity
                 End If
                 WriteObservationRows()
             Next
@@ -21,26 +21,26 @@ Namespace Reporting
         Private Sub ComputeSpans()
             Slot = 1
             ' Writes one row at a time and skips the index equal to Lower.
-            For Flags = 1 To PrimaryCell.Severity
-                If Flags <> PrimaryCell.Lower Then
-                    Depth = Flags
-                    Iteration = Flags
+            For CategoryIndex = 1 To PrimaryCell.Severity
+                If CategoryIndex <> PrimaryCell.Lower Then
+                    FirstCategory = CategoryIndex
+                    LastCategory = CategoryIndex
                     WriteObservationRows()
                 End If
             Next
         End Sub
 
         Private Sub WriteColumnBlocks()
-            Phase = 3
-            For Flags = 1 To PrimaryCell.Severity
-                If Flags <> PrimaryCell.Lower Then
-                    ' Splits the columns into blocks of three for each Flags except Lower. With
+            VarsPerBlock = 3
+            For CategoryIndex = 1 To PrimaryCell.Severity
+                If CategoryIndex <> PrimaryCell.Lower Then
+                    ' Splits the columns into blocks of three for each CategoryIndex except Lower. With
                     ' seven columns: 1-3, 4-6, 7-7.
-                    For Slot = 1 To _subModel.NumActiveXs Step Phase
-                        Tally = Slot
-                        Kind = Tally + Phase - 1
-                        If Kind > _subModel.NumActiveXs Then
-                            Kind = _subModel.NumActiveXs
+                    For Slot = 1 To _subModel.NumActiveXs Step VarsPerBlock
+                        FirstVar = Slot
+                        LastVar = FirstVar + VarsPerBlock - 1
+                        If LastVar > _subModel.NumActiveXs Then
+                            LastVar = _subModel.NumActiveXs
                         End If
                         WriteObservationRows()
                     Next

@@ -93,16 +93,16 @@ Partial Friend NotInheritable Class AreaCalculator
 								_rowValues(6) = ListSamples.FormatNumberValue(.Pred(.PredGroup).Upper, UnitName)
 							End If
 						Case 4 To 6
-							' One column per category from Depth to Iteration, starting at slot 3.
+							' One column per category from FirstCategory to LastCategory, starting at slot 3.
 							' Only six categories fit in slots 3 to 8.
 							SampleSize = 2
-							For ColumnCount = Depth To Iteration
+							For ColumnCount = FirstCategory To LastCategory
 								SampleSize = SampleSize + 1
 								_rowValues(SampleSize) = ListSamples.FormatNumberValue(.Pred(ColumnCount).Value, UnitName)
 							Next ColumnCount
 						Case 14 To 16
 							SampleSize = 2
-							For ColumnCount = Depth To Iteration
+							For ColumnCount = FirstCategory To LastCategory
 								SampleSize = SampleSize + 1
 								' The observed group scores 1 and the others 0, minus the
 								' predicted value. A predicted 0.7 for the observed group shows
@@ -132,35 +132,35 @@ Partial Friend NotInheritable Class AreaCalculator
 							' Each coefficient takes a value slot and a gauge slot: 3/4, then 5/6,
 							' then 7/8.
 							SampleSize = 1
-							For ColumnCount = Tally To Kind
+							For ColumnCount = FirstVar To LastVar
 								SampleSize = SampleSize + 2
-								_rowValues(SampleSize) = ListSamples.FormatNumberValue(.DFBeta(Flags, ColumnCount), FooterText)
+								_rowValues(SampleSize) = ListSamples.FormatNumberValue(.DFBeta(CategoryIndex, ColumnCount), FooterText)
 								
-								_rowValues(SampleSize + 1) = ListSamples.BuildBarGauge(Math.Abs(.DFBeta(Flags, ColumnCount)), PrimaryCell.DFBetaMinMax(ColumnCount), 15)
+								_rowValues(SampleSize + 1) = ListSamples.BuildBarGauge(Math.Abs(.DFBeta(CategoryIndex, ColumnCount)), PrimaryCell.DFBetaMinMax(ColumnCount), 15)
 							Next ColumnCount
 						Case 9
 							' Without a known observed group these columns stay blank.
 							If .CI(0) > 0 Then
-								_rowValues(3) = ListSamples.FormatNumberValue(.Hat(Flags), UnitName)
-								_rowValues(4) = ListSamples.BuildBarGauge(Math.Abs(.Hat(Flags)), PrimaryCell.HatMinMax, 15)
+								_rowValues(3) = ListSamples.FormatNumberValue(.Hat(CategoryIndex), UnitName)
+								_rowValues(4) = ListSamples.BuildBarGauge(Math.Abs(.Hat(CategoryIndex)), PrimaryCell.HatMinMax, 15)
 								
-								_rowValues(5) = ListSamples.FormatNumberValue(.DFC(Flags), UnitName)
-								_rowValues(6) = ListSamples.BuildBarGauge(Math.Abs(.DFC(Flags)), PrimaryCell.DFCMinMax, 15)
+								_rowValues(5) = ListSamples.FormatNumberValue(.DFC(CategoryIndex), UnitName)
+								_rowValues(6) = ListSamples.BuildBarGauge(Math.Abs(.DFC(CategoryIndex)), PrimaryCell.DFCMinMax, 15)
 								
-								_rowValues(7) = ListSamples.FormatNumberValue(.DFCBar(Flags), UnitName)
-								_rowValues(8) = ListSamples.BuildBarGauge(Math.Abs(.DFCBar(Flags)), PrimaryCell.DFCBarMinMax, 15)
+								_rowValues(7) = ListSamples.FormatNumberValue(.DFCBar(CategoryIndex), UnitName)
+								_rowValues(8) = ListSamples.BuildBarGauge(Math.Abs(.DFCBar(CategoryIndex)), PrimaryCell.DFCBarMinMax, 15)
 							End If
 						Case 10
 							If .CI(0) > 0 Then
-								_rowValues(3) = ListSamples.FormatNumberValue(.Hat(Flags), UnitName)
-								_rowValues(4) = ListSamples.BuildBarGauge(Math.Abs(.Hat(Flags)), PrimaryCell.HatMinMax, 15)
+								_rowValues(3) = ListSamples.FormatNumberValue(.Hat(CategoryIndex), UnitName)
+								_rowValues(4) = ListSamples.BuildBarGauge(Math.Abs(.Hat(CategoryIndex)), PrimaryCell.HatMinMax, 15)
 								
-								_rowValues(5) = ListSamples.FormatNumberValue(.DFDev(Flags), UnitName)
-								_rowValues(6) = ListSamples.BuildBarGauge(Math.Abs(.DFDev(Flags)), PrimaryCell.DFDevMinMax, 15)
+								_rowValues(5) = ListSamples.FormatNumberValue(.DFDev(CategoryIndex), UnitName)
+								_rowValues(6) = ListSamples.BuildBarGauge(Math.Abs(.DFDev(CategoryIndex)), PrimaryCell.DFDevMinMax, 15)
 								
-								_rowValues(7) = ListSamples.FormatNumberValue(.DFChi2(Flags), UnitName)
+								_rowValues(7) = ListSamples.FormatNumberValue(.DFChi2(CategoryIndex), UnitName)
 								
-								_rowValues(8) = ListSamples.BuildBarGauge(Math.Abs(.DFChi2(Flags)), PrimaryCell.DFChi2MinMax, 15)
+								_rowValues(8) = ListSamples.BuildBarGauge(Math.Abs(.DFChi2(CategoryIndex)), PrimaryCell.DFChi2MinMax, 15)
 							End If
 						End Select
 					End If

@@ -50,27 +50,27 @@ Partial Friend NotInheritable Class AreaCalculator
 
     Private Columns As Int32
     Private Rows As Int32
-    Private Depth As Int32
+    Private FirstCategory As Int32
     Private Precision As Int32
     Private FormatCode As String
     Private SecondaryFactors As Factors.FactorType()
-    Private Tally As Int32
+    Private FirstVar As Int32
     Private Offset As Int32
     Private Description As String
     Private Indexes As Int32()
     Private Names As String()
-    Private Flags As Int32
+    Private CategoryIndex As Int32
     Private Weight As Double
     Private CategoryType As LogLinearModels.MLCatType
 
-    Private Stride As Int32
+    Private ActiveXIndex As Int32
     Private Limit As Int32
     Private Margin As Int32
     Private Padding As Int32
     Private Gap As Int32
     Private Level As Int32
-    Private Group As Int32
-    Private Phase As Int32
+    Private CategoriesPerBlock As Int32
+    Private VarsPerBlock As Int32
     Private PrimaryPlot As Reporting2.ScatPlotInType
     Private SecondaryPlot As Reporting2.ScatPlotInType
     Private Rank As Int32
@@ -90,11 +90,11 @@ Partial Friend NotInheritable Class AreaCalculator
     Private Anchor As Int32
     Private Span As Int32
     Private Ratio As Double
-    Private Iteration As Int32
+    Private LastCategory As Int32
     Private Batch As Int32
     Private LowerBound As Double
     Private UpperBound As Double
-    Private Kind As Int32
+    Private LastVar As Int32
     Private SecondaryCell As CoxModels.RegressionOutput
     Private Zoom As Int32
     Private Marker As Int32
