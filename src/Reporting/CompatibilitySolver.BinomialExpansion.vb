@@ -11,20 +11,20 @@ Namespace Reporting
 
 			'Determine the number of terms that are not identically zero.
 
-			If Sample < 3 Then
-				Minimum = Sample
+			If FactorCount < 3 Then
+				Minimum = FactorCount
 			Else
 				Minimum = 3
 			End If
 
-			' Index 0 is never filled; entries start at 1. With Sample 4 and counts 4, 6, 4,
+			' Index 0 is never filled; entries start at 1. With FactorCount 4 and counts 4, 6, 4,
 			' Profile is 4 + 14 = 18, enough for the Minimum + 1 base entries plus every expanded
 			' term.
 			ReDim termCounts(Minimum)
 			Profile = Minimum + 1
 
 			For _rowIndex = 1 To Minimum
-				ComputeBinomial(Sample, _rowIndex, termCounts(_rowIndex))
+				ComputeBinomial(FactorCount, _rowIndex, termCounts(_rowIndex))
 				Profile = Profile + termCounts(_rowIndex)
 			Next _rowIndex
 

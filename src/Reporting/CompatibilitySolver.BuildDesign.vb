@@ -22,8 +22,8 @@ Namespace Reporting
       ReDim Cells(0, 0)
 
       Lane = 20
-      ReDim Matrix(Sample, Lane)
-      ReDim Edges(Sample)
+      ReDim Matrix(FactorCount, Lane)
+      ReDim Edges(FactorCount)
 
       ' Revision ends as the largest VarNo, so Entries can be indexed by any variable number.
       Revision = 0
@@ -58,7 +58,7 @@ Namespace Reporting
             End If
             If Brackets(Checks) = 1 Then
               Shift2 = Shift2 + 1
-              PatternTables.UpdateFactorsLoop(Sample, Lane, Factors, Weights, Entries, Matrix)
+              PatternTables.UpdateFactorsLoop(FactorCount, Lane, Factors, Weights, Entries, Matrix)
             End If
           End If
         End If
@@ -71,13 +71,13 @@ Namespace Reporting
       End If
 
       Turn = 0
-      For Group = 1 To Sample
+      For Group = 1 To FactorCount
         If Weights(Group) > Turn Then Turn = Weights(Group)
       Next
 
-      ReDim Cells(Sample, Turn)
+      ReDim Cells(FactorCount, Turn)
 
-      For Group = 1 To Sample
+      For Group = 1 To FactorCount
         Span = Weights(Group)
         ' Every factor needs at least two levels; otherwise the message names the factor number
         ' and the build stops.
@@ -133,16 +133,16 @@ Namespace Reporting
       End If
 
       Bound = 1
-      ' Sample = 3 gives Bolt = 8 and Weld = 7.
-      Bolt = CInt(2 ^ Sample)
+      ' FactorCount = 3 gives Bolt = 8 and Weld = 7.
+      Bolt = CInt(2 ^ FactorCount)
       Weld = Bolt - 1
       ' Bound is the product of (levels + 1). Levels 2 and 3 give 3 * 4 = 12.
-      For _rowIndex = 1 To Sample
+      For _rowIndex = 1 To FactorCount
         Bound = Bound * (Weights(_rowIndex) + 1)
       Next
 
-      If Sample > 1 Then
-        For Sides = 2 To Sample
+      If FactorCount > 1 Then
+        For Sides = 2 To FactorCount
           If Weights(Sides) > 0 Then
             Pairs(Sides) = 1
             ' Pairs(Sides) is the product of (levels + 1) over earlier factors. Levels 2, 3, 4

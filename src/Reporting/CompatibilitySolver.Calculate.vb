@@ -25,13 +25,13 @@ Partial Friend NotInheritable Class CompatibilitySolver
         ListSamples.LoadDefaultSizes(Skew, Sweep)
 
         ' factors
-        Sample = 0
+        FactorCount = 0
         ' Each factor is read from panel rows 3, 5, ..., 15, so at most seven factors are read.
-        ' Sample counts the ones found.
+        ' FactorCount counts the ones found.
         For _rowIndex = 1 To 7
-            CellClassifier.AddFactorVariable(Factors, _rowIndex * 2 + 1, 0, Sample, PanelObjects)
+            CellClassifier.AddFactorVariable(Factors, _rowIndex * 2 + 1, 0, FactorCount, PanelObjects)
         Next
-        If Sample < 1 Then
+        If FactorCount < 1 Then
             _errorMessage = _messages(68)
             GoTo L2
         End If
@@ -39,19 +39,19 @@ Partial Friend NotInheritable Class CompatibilitySolver
         ' A positive Frames value reserves one more Values slot after the factors, at index Chord.
         ' Values(0) is not filled here.
         If Frames > 0 Then
-            Chord = Sample + 1
+            Chord = FactorCount + 1
         Else
-            Chord = Sample
+            Chord = FactorCount
         End If
         ReDim Values(Chord)
 
         Heading = ""
-        For _rowIndex = 1 To Sample
+        For _rowIndex = 1 To FactorCount
             Values(_rowIndex) = Factors(_rowIndex).Var
             Values(_rowIndex).InternalType = ZENDEZO.Enums._InternalType.Text
             Heading = Heading & ProcDataHelpers.GetVarDisplayName(Factors(_rowIndex), Skew, 0)
             ' The separator goes only between names, so the heading has no trailing separator.
-            If _rowIndex < Sample Then
+            If _rowIndex < FactorCount Then
                 Heading &= StringTable.ReadString(193492)
             End If
         Next
@@ -68,7 +68,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
             Header = Header & StringTable.ReadString(393449) & CStr(Load)
         End If
 
-        Cycle = CInt(SpecialFunctions.ToDouble2(PanelObjects(21).V(0)))
+        MaxPasses = CInt(SpecialFunctions.ToDouble2(PanelObjects(21).V(0)))
         Strand = CInt(SpecialFunctions.ToDouble2(PanelObjects(26).V(0)))
         Ratio = RangeSolver.ClampValue(PanelObjects(23).V(0), 0, 10000000)
         Depth = RangeSolver.ClampValue(PanelObjects(28).V(0), 0, 1)
@@ -78,7 +78,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
         Select Case Shape
             Case 0
                 ' Case 0 keeps one character of this string per factor.
-                Format = Left(StringTable.ReadString(1191722), Sample)
+                Format = Left(StringTable.ReadString(1191722), FactorCount)
             Case 1, 2, 3, 4
                 Format = Microsoft.VisualBasic.Strings.Format(Shape, "") & _messages(52)
             Case Else
@@ -203,7 +203,7 @@ L2:
     End Sub
 
     Private Sub BuildSegmentTable()
-        Row = Sample + 1
+        Row = FactorCount + 1
         Sequence = 1
         ReDim Keys(Bolt)
         ReDim Bands(Bolt)
@@ -213,7 +213,7 @@ L2:
         ' one entry for each combination of factors
         For _rowIndex = 1 To Weld
             Cursor = 1
-            For Height = 1 To Sample
+            For Height = 1 To FactorCount
                 ' Bit (Height - 1) of _rowIndex picks factor Height, so each _rowIndex from 1 to
                 ' Weld names one combination of factors. Its count is the product of (levels - 1)
                 ' over the chosen factors, and its label joins the letters A, B, C and so on.

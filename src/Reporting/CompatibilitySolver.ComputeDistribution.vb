@@ -17,7 +17,7 @@ Namespace Reporting
 			'Compute CellCount
 			CellCount = 1
 			' CellCount is the number of cells. For factors with 2 and 3 categories it is 6.
-			For Group = 1 To Sample
+			For Group = 1 To FactorCount
 				CellCount = CellCount * Weights(Group)
 			Next Group
 
@@ -31,7 +31,7 @@ Namespace Reporting
 
 			'Create the Condition Matricies and CellCount
 			CellCount = 1
-			For Group = 1 To Sample
+			For Group = 1 To FactorCount
 				CellCount = CellCount * Weights(Group)
 				Counts(Group) = 1
 				Orders(Group) = 1
@@ -41,14 +41,14 @@ Namespace Reporting
 			ReDim Starts(Bound)
 			Delta = 0
 			For Run = 1 To CellCount
-				PatternTables.ComputeLinearSum(Sample, Counts, Pairs, Retries)
+				PatternTables.ComputeLinearSum(FactorCount, Counts, Pairs, Retries)
 				' A zero or negative weight has no log, so the run stops here and the message
 				' lists that cell's category labels between messages 71 and 73.
 				If _weights(Retries) > 0 Then
 					Samples(Retries) = Log(_weights(Retries))
 				Else
 					_errorMessage = ""
-					For Group = 1 To Sample
+					For Group = 1 To FactorCount
 						_errorMessage = _errorMessage & Cells(Group, Counts(Group))
 					Next Group
 					_errorMessage = _messages(71) + _errorMessage + _messages(73)
@@ -66,12 +66,12 @@ Namespace Reporting
 			Next Run
 
 			Bias = 1
-			For Group = 1 To Sample
+			For Group = 1 To FactorCount
 				Bias = Bias * Weights(Group)
 				Counts(Group) = 1
 			Next Group
 			For _rowIndex = 1 To Bias
-				PatternTables.ComputeLinearSum(Sample, Counts, Pairs, Retries)
+				PatternTables.ComputeLinearSum(FactorCount, Counts, Pairs, Retries)
 				Thickness = Samples(Retries)
 				Area = _weights(Retries)
 				Pass = Offsets(Retries)
@@ -84,11 +84,11 @@ Namespace Reporting
 					Loads(Retries) = Ceiling
 					Nodes(Retries) = 1
 				End If
-				For [End] = 1 To Sample
+				For [End] = 1 To FactorCount
 					Orders([End]) = 0
 				Next [End]
 				For Panel = 1 To Weld
-					PatternTables.ComputeLinearSum(Sample, Orders, Pairs, Retries)
+					PatternTables.ComputeLinearSum(FactorCount, Orders, Pairs, Retries)
 					Loads(Retries) = Loads(Retries) + Ceiling
 					Nodes(Retries) = Nodes(Retries) + 1
 					Samples(Retries) = Samples(Retries) + Thickness
@@ -98,11 +98,11 @@ Namespace Reporting
 					' Orders counts through the margins that contain this cell. Each factor sits
 					' either at its level or at 0, where 0 means summed over. Setting [End] to 0
 					' ends the loop after one step.
-					For [End] = Sample To 1 Step -1
+					For [End] = FactorCount To 1 Step -1
 						If Orders([End]) = 0 Then
 							Orders([End]) = Counts([End])
 							Section = [End] + 1
-							For Layer = Section To Sample
+							For Layer = Section To FactorCount
 								Orders(Layer) = 0
 							Next Layer
 							[End] = 0
@@ -111,10 +111,10 @@ Namespace Reporting
 				Next Panel
 				' This advances the last factor fastest, while AdvanceCounters advances the first
 				' factor fastest. Both orders still visit every cell once.
-				For Group = Sample To 1 Step -1
+				For Group = FactorCount To 1 Step -1
 					If Counts(Group) < Weights(Group) Then
 						Counts(Group) = Counts(Group) + 1
-						For Level = Group + 1 To Sample
+						For Level = Group + 1 To FactorCount
 							Counts(Level) = 1
 						Next Level
 						Group = 0
@@ -139,7 +139,7 @@ Namespace Reporting
 
 			'Initialize
 			Bias = 1
-			For Group = 1 To Sample
+			For Group = 1 To FactorCount
 				' This counts every level per factor plus level 0. For factors with 2 and 3
 				' categories it gives 3 * 4 = 12 entries.
 				Bias = Bias * (Weights(Group) + 1)
@@ -151,11 +151,11 @@ Namespace Reporting
 
 			'Increments Counts(i) for the next cell; when Counts(i) passes the
 			'  number of categories for factor i it is reset to 1 and the next factor is incremented.
-			For Group = 1 To Sample
+			For Group = 1 To FactorCount
 				Counts(Group) = Counts(Group) + 1
 				If Counts(Group) <= Weights(Group) Then
 					' No carry is needed, so the loop ends here.
-					Group = Sample + 1
+					Group = FactorCount + 1
 				Else
 					Counts(Group) = 1
 				End If
@@ -163,14 +163,14 @@ Namespace Reporting
 		End Sub
 
 		Private Sub ComputeWeights()
-			For Group = 1 To Sample
+			For Group = 1 To FactorCount
 				Counts(Group) = 1
 				Orders(Group) = 1
 			Next Group
 
 			For Run = 1 To CellCount
 
-				PatternTables.ComputeLinearSum(Sample, Counts, Pairs, Retries)
+				PatternTables.ComputeLinearSum(FactorCount, Counts, Pairs, Retries)
 
 				If Beam = 2 Then
 					_weights(Retries) = Ratios(Run)
@@ -191,10 +191,10 @@ Namespace Reporting
 				End If
 				If Brackets(Checks) > 0 Then
 					ProcDataHelpers.LoadRowValuesOrBlank(Checks, Chord, Values, Entries, Grade)
-					For Group = 1 To Sample
+					For Group = 1 To FactorCount
 						Counts(Group) = PatternTables.ComputeGroupStatistic(Entries(Factors(Group).Var.VarNo), Weights(Group), Group, Factors(Group).Var.DataType, Cells)
 					Next Group
-					PatternTables.ComputeLinearSum(Sample, Counts, Pairs, Retries)
+					PatternTables.ComputeLinearSum(FactorCount, Counts, Pairs, Retries)
 					' Without a weight column, each row counts as 1.
 					If Frames > 0 Then
 						Shear = CDbl(Entries(Frames))
@@ -208,12 +208,12 @@ Namespace Reporting
 
 			' The constant is added to every cell, including cells that no data row reached.
 			If Load > 0 Then
-				For Group = 1 To Sample
+				For Group = 1 To FactorCount
 					Counts(Group) = 1
 					Orders(Group) = 1
 				Next Group
 				For Run = 1 To CellCount
-					PatternTables.ComputeLinearSum(Sample, Counts, Pairs, Retries)
+					PatternTables.ComputeLinearSum(FactorCount, Counts, Pairs, Retries)
 					_weights(Retries) = _weights(Retries) + Load
 					AdvanceCounters()
 				Next Run

@@ -30,8 +30,8 @@ Namespace Reporting
 
             If Len(_errorMessage) > 0 Then Exit Sub
 
-            ReDim Extents(Sample)
-            ReDim Sizes(Sample)
+            ReDim Extents(FactorCount)
+            ReDim Sizes(FactorCount)
 
             ' Terms are bit masks over the factors, and a subset's mask is never larger than its
             ' superset's. Going upward means each term's total already has its own sub-terms
@@ -44,7 +44,7 @@ Namespace Reporting
                     Stage = Len(Keys(Run))
                     Text = Keys(Run)
                     Rib = 1
-                    For Height = 1 To Sample
+                    For Height = 1 To FactorCount
                         ' Factor 1 is letter "A", factor 2 is "B", and so on. Rib becomes the
                         ' number of level combinations of this term, for example 3 × 4 = 12.
                         If InStr(Text, Chr(Height + 64)) > 0 Then
@@ -57,7 +57,7 @@ Namespace Reporting
                         End If
                     Next
                     For Panel = 1 To Rib
-                        PatternTables.ComputeLinearSum(Sample, Counts, Pairs, Retries)
+                        PatternTables.ComputeLinearSum(FactorCount, Counts, Pairs, Retries)
                         ' Read once per cell, because only terms after Run are changed below.
                         Ceiling = Loads(Retries)
                         For Chunk = Run + 1 To Weld
@@ -67,7 +67,7 @@ Namespace Reporting
                                 Loops = Len(Keys(Chunk))
                                 Token = Keys(Chunk)
                                 Deck = 1
-                                For Height = 1 To Sample
+                                For Height = 1 To FactorCount
                                     If InStr(Token, Chr(Height + 64)) > 0 Then
                                         Extents(Height) = 1
                                         Sizes(Height) = 1
@@ -78,9 +78,9 @@ Namespace Reporting
                                     End If
                                 Next
                                 For Zone = 1 To Deck
-                                    PatternTables.ComputeLinearSum(Sample, Sizes, Pairs, Shift)
+                                    PatternTables.ComputeLinearSum(FactorCount, Sizes, Pairs, Shift)
                                     Selected = 0
-                                    For Height = 1 To Sample
+                                    For Height = 1 To FactorCount
                                         If Counts(Height) > 0 AndAlso Counts(Height) = Sizes(Height) Then
                                             Selected = Selected + 1
                                         End If
@@ -90,11 +90,11 @@ Namespace Reporting
                                     If Selected = Stage Then
                                         Loads(Shift) = Loads(Shift) - Ceiling
                                     End If
-                                    PatternTables.AdvanceCombinationInt(Sample, Weights, Sizes, Extents)
+                                    PatternTables.AdvanceCombinationInt(FactorCount, Weights, Sizes, Extents)
                                 Next
                             End If
                         Next
-                        PatternTables.AdvanceCombinationInt(Sample, Weights, Counts, Orders)
+                        PatternTables.AdvanceCombinationInt(FactorCount, Weights, Counts, Orders)
                     Next
                 End If
             Next
@@ -111,7 +111,7 @@ Namespace Reporting
                     Stage = Len(Keys(Run))
                     Text = Keys(Run)
                     Rib = 1
-                    For Height = 1 To Sample
+                    For Height = 1 To FactorCount
                         If InStr(Text, Chr(Height + 64)) > 0 Then
                             Rib = Rib * Weights(Height)
                             Orders(Height) = 1
@@ -122,7 +122,7 @@ Namespace Reporting
                         End If
                     Next
                     For Panel = 1 To Rib
-                        PatternTables.ComputeLinearSum(Sample, Counts, Pairs, Retries)
+                        PatternTables.ComputeLinearSum(FactorCount, Counts, Pairs, Retries)
                         ' Chunk ranges over every sub-term of Run, including Run itself.
                         For Chunk = 1 To Run
                             If (Run And Chunk) = Chunk Then
@@ -132,9 +132,9 @@ Namespace Reporting
                                 ' Factors in Chunk stay at the current cell's level. Every other
                                 ' factor starts at level 1 and is stepped through all of its Deck
                                 ' combinations.
-                                ReDim workCounts(Sample)
+                                ReDim workCounts(FactorCount)
                                 Gap = 1
-                                For Height = 1 To Sample
+                                For Height = 1 To FactorCount
                                     If InStr(Token, Chr(Height + 64)) > 0 Then
                                         Extents(Height) = Orders(Height)
                                         Sizes(Height) = Counts(Height)
@@ -156,7 +156,7 @@ Namespace Reporting
                                     End If
                                 Next
                                 For Zone = 1 To Deck
-                                    PatternTables.ComputeLinearSum(Sample, workCounts, Pairs, Kind)
+                                    PatternTables.ComputeLinearSum(FactorCount, workCounts, Pairs, Kind)
                                     If Gap > 0 Then
                                         If Gauge <> 0 Then
                                             Forces(Retries) = Forces(Retries) + Gap / _weights(Kind)
@@ -164,7 +164,7 @@ Namespace Reporting
                                             Forces(Retries) = Forces(Retries) + Gap / Ratios(Starts(Kind))
                                         End If
                                     End If
-                                    AdvanceCounters(Sample, Weights, Sizes, Extents, workCounts)
+                                    AdvanceCounters(FactorCount, Weights, Sizes, Extents, workCounts)
                                 Next
                             End If
                         Next
@@ -172,7 +172,7 @@ Namespace Reporting
                         ' taken. With a sum of 8, Delta 10 and CellCount 3: 18 / 9 = 2, root 1.414.
                         Forces(Retries) = (Forces(Retries) + Delta) / CellCount / CellCount
                         Forces(Retries) = Sqrt(Forces(Retries))
-                        PatternTables.AdvanceCombinationInt(Sample, Weights, Counts, Orders)
+                        PatternTables.AdvanceCombinationInt(FactorCount, Weights, Counts, Orders)
                     Next
                 End If
             Next
@@ -184,12 +184,12 @@ Namespace Reporting
             RowCount = 1
 
             ' Set every level to 1 so the first linear index is the first cell.
-            For Group = 1 To Sample
+            For Group = 1 To FactorCount
                 Counts(Group) = 1
             Next
 
             For Run = 1 To CellCount
-                PatternTables.ComputeLinearSum(Sample, Counts, Pairs, Retries)
+                PatternTables.ComputeLinearSum(FactorCount, Counts, Pairs, Retries)
                 _weights(Retries) = lastProfiles(Run)
                 Profiles(Run) = lastProfiles(Run)
                 Ratios(Run) = lastRatios(Run)

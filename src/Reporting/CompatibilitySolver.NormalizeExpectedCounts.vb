@@ -4,7 +4,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
         Prefix = Suffix
         StyleMapper.AppendLine(_panel.RichTextBox_Notes, _messages(36) & StringTable.ReadString(50523) & Prefix)
         CoefficientBound = CellCount
-        Column = 0
+        TermCount = 0
         ListSamples.RemoveAllOccurrences(Prefix, StringTable.ReadString(50523))
         Prefix = UCase(Prefix)
         Solve()
@@ -15,30 +15,30 @@ Partial Friend NotInheritable Class CompatibilitySolver
         End If
         ' Arrays are allocated only after Solve reports no error.
         If Len(_errorMessage) > 0 Then Exit Sub
-        Grid = New Integer(Sample, Column) {}
-        For _rowIndex = 1 To Column
+        Grid = New Integer(FactorCount, TermCount) {}
+        For _rowIndex = 1 To TermCount
             Digits = Len(Strings(_rowIndex))
             If Digits > 0 Then
                 For Height = 1 To Digits
                     ' Letters map to variable numbers, with "A" as 1 and "B" as 2. Characters past
-                    ' position Sample are dropped.
+                    ' position FactorCount are dropped.
                     Checks = Asc(Mid(Strings(_rowIndex), Height, 1)) - 64
-                    If Height <= Sample Then Grid(Height, _rowIndex) = Checks
+                    If Height <= FactorCount Then Grid(Height, _rowIndex) = Checks
                 Next Height
             End If
         Next _rowIndex
 
-        Plate = Column * CellCount + Column
-        Reactions = New Double(Plate) {}
+        ReactionBound = TermCount * CellCount + TermCount
+        Reactions = New Double(ReactionBound) {}
         Coefficients = New Double(CoefficientBound) {}
-        Deflections = New Double(Cycle) {}
+        Deflections = New Double(MaxPasses) {}
 
-        Lengths = New Integer(Column) {}
-        Ids = New Integer(Sample) {}
-        Flags = New Integer(Sample) {}
+        Lengths = New Integer(TermCount) {}
+        Ids = New Integer(FactorCount) {}
+        Flags = New Integer(FactorCount) {}
 
-        Basis = 0
-        Quantity = 0
+        FitErrorCode = 0
+        PassesUsed = 0
 
         Call NormalizeExpectedCounts()
         'Compute Pi
@@ -83,13 +83,13 @@ Partial Friend NotInheritable Class CompatibilitySolver
         ' Compute the solutions for Newton-Raphson iterations
         ' to maximize log likelihood function.
 
-        If Sample <= 0 Then
-            Basis = 4
+        If FactorCount <= 0 Then
+            FitErrorCode = 4
             Exit Sub
         End If
 
-        If Cycle <= 0 Then
-            Basis = 4
+        If MaxPasses <= 0 Then
+            FitErrorCode = 4
             Exit Sub
         End If
 
@@ -98,9 +98,9 @@ Partial Friend NotInheritable Class CompatibilitySolver
 
         ' Compute Sum of the products of levels
         Bin = 1
-        For Height = 1 To Sample
+        For Height = 1 To FactorCount
             If Weights(Height) <= 0 Then
-                Basis = 4
+                FitErrorCode = 4
                 Exit Sub
             Else
                 ' Bin is the full cell count. Weights 2, 3 and 4 give 24 cells, which must not
@@ -111,7 +111,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
 
 
         If Bin > CellCount Then
-            Basis = 2
+            FitErrorCode = 2
             Exit Sub
         End If
 
@@ -124,7 +124,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
         ' Get Sum of the Lambdas and Sum of Ted
         For _rowIndex = 1 To Bin
             If Profiles(_rowIndex) < 0.0# Or Ratios(_rowIndex) < 0.0# Then
-                Basis = 4
+                FitErrorCode = 4
                 Exit Sub
             End If
             Shear = Shear + Profiles(_rowIndex)
@@ -132,7 +132,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
         Next _rowIndex
 
         If Eccentricity = 0.0# Then
-            Basis = 4
+            FitErrorCode = 4
             Exit Sub
         End If
 
@@ -146,9 +146,9 @@ Partial Friend NotInheritable Class CompatibilitySolver
         Next _rowIndex
 
         ' Put combination of variable choices in STAR
-        If Column <= 0 Or Grid(1, 1) = 0 Then Exit Sub
+        If TermCount <= 0 Or Grid(1, 1) = 0 Then Exit Sub
         Chain = 1
-        For _rowIndex = 1 To Column
+        For _rowIndex = 1 To TermCount
             If Grid(1, _rowIndex) = 0 Then
                 Exit For
             End If
@@ -159,31 +159,31 @@ Partial Friend NotInheritable Class CompatibilitySolver
 
 
             ' Check cell numbers
-            For Height = 1 To Sample
+            For Height = 1 To FactorCount
                 Flags(Height) = 0
             Next Height
 
-            For Height = 1 To Sample
+            For Height = 1 To FactorCount
                 Checks = Grid(Height, _rowIndex)
                 If Checks = 0 Then
                     Exit For
                 End If
 
-                If Checks < 0 Or Checks > Sample Then
-                    Basis = 1
+                If Checks < 0 Or Checks > FactorCount Then
+                    FitErrorCode = 1
                     Exit Sub
                 End If
                 ' A variable may appear only once in a term. Flags is cleared for every term, so
                 ' repeats across terms are allowed.
                 If Flags(Checks) <> 0 Then
-                    Basis = 1
+                    FitErrorCode = 1
                     Exit Sub
                 End If
                 Flags(Checks) = -1
                 Bin = Bin * Weights(Checks)
             Next Height
             If Bin > CoefficientBound Then
-                Basis = 2
+                FitErrorCode = 2
                 Exit Sub
             End If
 
@@ -196,45 +196,45 @@ Partial Friend NotInheritable Class CompatibilitySolver
         'Put combinations of design variables in VARS
         Span = _rowIndex - 1
         ' Span is the number of terms read: Exit For leaves _rowIndex on the first empty column,
-        ' and a full loop leaves it at Column + 1.
-        If Chain > Plate + 1 Then
-            Basis = 2
+        ' and a full loop leaves it at TermCount + 1.
+        If Chain > ReactionBound + 1 Then
+            FitErrorCode = 2
             Exit Sub
         End If
 
         For _rowIndex = 1 To Span
-            For Height = 1 To Sample
+            For Height = 1 To FactorCount
                 Ids(Height) = Grid(Height, _rowIndex)
             Next Height
-            AccumulateTerms(Sample, Profiles, Reactions, Lengths(_rowIndex), CellCount, Plate, Weights, Ids)
+            AccumulateTerms(FactorCount, Profiles, Reactions, Lengths(_rowIndex), CellCount, ReactionBound, Weights, Ids)
         Next _rowIndex
 
         ChartHelpers.PollForCancel()
 
-        For Checks = 1 To Cycle
+        For Checks = 1 To MaxPasses
             Axial = 0
             For _rowIndex = 1 To Span
-                For Height = 1 To Sample
+                For Height = 1 To FactorCount
                     Ids(Height) = Grid(Height, _rowIndex)
                 Next Height
-                AccumulateTerms(Sample, Ratios, Coefficients, 1, CellCount, CoefficientBound, Weights, Ids)
-                ComputeCorrectionTerms(Sample, Ratios, Coefficients, Reactions, Lengths(_rowIndex), CellCount, CoefficientBound, Plate, Weights, Ids, Axial)
+                AccumulateTerms(FactorCount, Ratios, Coefficients, 1, CellCount, CoefficientBound, Weights, Ids)
+                ComputeCorrectionTerms(FactorCount, Ratios, Coefficients, Reactions, Lengths(_rowIndex), CellCount, CoefficientBound, ReactionBound, Weights, Ids, Axial)
             Next _rowIndex
             Deflections(Checks) = Axial
             ' Iteration stops at the first pass whose accumulated Axial falls below Ratio, and
-            ' Quantity records that pass number.
+            ' PassesUsed records that pass number.
             If Axial < Ratio Then
-                Quantity = Checks
+                PassesUsed = Checks
                 Exit Sub
             End If
 
         Next Checks
-        ' Running out of passes is reported with Basis 3 only when more than one pass was allowed.
-        If Cycle <= 1 Then
-            Quantity = 1
+        ' Running out of passes is reported with FitErrorCode 3 only when more than one pass was allowed.
+        If MaxPasses <= 1 Then
+            PassesUsed = 1
         Else
-            Basis = 3
-            Quantity = Cycle
+            FitErrorCode = 3
+            PassesUsed = MaxPasses
         End If
     End Sub
 
@@ -246,8 +246,8 @@ Partial Friend NotInheritable Class CompatibilitySolver
         Beam = 1
         ' [Step] is capped at 4, so Mode peaks at 9 (five fitted models plus four differences) and
         ' stays within the arrays sized 10.
-        If Sample <= 4 Then
-            [Step] = Sample
+        If FactorCount <= 4 Then
+            [Step] = FactorCount
         Else
             [Step] = 4
         End If

@@ -3,48 +3,48 @@ Namespace Reporting
 
         Private Sub Solve()
             If Prefix = StringTable.ReadString(28406) & _messages(52) Then
-                If Sample < 1 Then
+                If FactorCount < 1 Then
                     _errorMessage = _messages(56)
                     Exit Sub
                 End If
                 Prefix = ""
-                For _rowIndex = 1 To Sample
+                For _rowIndex = 1 To FactorCount
                     Prefix = Prefix & Chr(_rowIndex + 64) & StringTable.ReadString(37484)
                 Next
             ElseIf Prefix = StringTable.ReadString(20632) & _messages(52) Then
-                If Sample < 2 Then
+                If FactorCount < 2 Then
                     _errorMessage = _messages(57)
                     Exit Sub
                 End If
                 Prefix = ""
-                For _rowIndex = 1 To Sample - 1
-                    For Height = _rowIndex + 1 To Sample
+                For _rowIndex = 1 To FactorCount - 1
+                    For Height = _rowIndex + 1 To FactorCount
                         Prefix = Prefix & Chr(_rowIndex + 64) & Chr(Height + 64) & StringTable.ReadString(37484)
                     Next
                 Next
             ElseIf Prefix = StringTable.ReadString(20638) & _messages(52) Then
-                If Sample < 3 Then
+                If FactorCount < 3 Then
                     _errorMessage = _messages(58)
                     Exit Sub
                 End If
                 Prefix = ""
-                For _rowIndex = 1 To Sample - 2
-                    For Height = _rowIndex + 1 To Sample - 1
-                        For Checks = Height + 1 To Sample
+                For _rowIndex = 1 To FactorCount - 2
+                    For Height = _rowIndex + 1 To FactorCount - 1
+                        For Checks = Height + 1 To FactorCount
                             Prefix = Prefix & Chr(_rowIndex + 64) & Chr(Height + 64) & Chr(Checks + 64) & StringTable.ReadString(37484)
                         Next
                     Next
                 Next
             ElseIf Prefix = StringTable.ReadString(28409) & _messages(52) Then
                 Prefix = ""
-                If Sample < 4 Then
+                If FactorCount < 4 Then
                     _errorMessage = _messages(59)
                     Exit Sub
                 End If
-                For _rowIndex = 1 To Sample - 3
-                    For Height = _rowIndex + 1 To Sample - 2
-                        For Checks = Height + 1 To Sample - 1
-                            For MaxDepth = Checks + 1 To Sample
+                For _rowIndex = 1 To FactorCount - 3
+                    For Height = _rowIndex + 1 To FactorCount - 2
+                        For Checks = Height + 1 To FactorCount - 1
+                            For MaxDepth = Checks + 1 To FactorCount
                                 Prefix = Prefix & Chr(_rowIndex + 64) & Chr(Height + 64) & Chr(Checks + 64) & Chr(MaxDepth + 64) & StringTable.ReadString(37484)
                             Next
                         Next
@@ -58,19 +58,19 @@ Namespace Reporting
             Digits = Len(Prefix)
             Height = 0
             ' Separators are counted only between the first and last characters, so terms =
-            ' separators + 1. Two inner separators give a Column of 3.
+            ' separators + 1. Two inner separators give a TermCount of 3.
             For _rowIndex = 2 To Digits - 1
                 If Mid(Prefix, _rowIndex, 1) = StringTable.ReadString(37484) Then
                     Height = Height + 1
                 End If
             Next
-            Column = Height + 1
-            ' Index 0 stays unused, and terms fill 1 to Column.
-            ReDim Strings(Column)
+            TermCount = Height + 1
+            ' Index 0 stays unused, and terms fill 1 to TermCount.
+            ReDim Strings(TermCount)
             Height = 1
-            ' This is the highest letter allowed. Sample 4 gives "D", and Chr(n + 64) maps 1 to
+            ' This is the highest letter allowed. FactorCount 4 gives "D", and Chr(n + 64) maps 1 to
             ' "A".
-            Notes = Chr(64 + Sample)
+            Notes = Chr(64 + FactorCount)
             For _rowIndex = 1 To Digits
                 Tag = Mid(Prefix, _rowIndex, 1)
                 If Tag = StringTable.ReadString(37484) Then
@@ -86,7 +86,7 @@ Namespace Reporting
             Next
             ' Sorting each term's letters makes equal letter sets compare the same.
             If Passes <> 0 Then
-                For _rowIndex = 1 To Column
+                For _rowIndex = 1 To TermCount
                     Strings(_rowIndex) = Trim(Strings(_rowIndex))
                     ArraySorter.SortStringChars(Strings(_rowIndex))
                 Next
@@ -95,13 +95,13 @@ Namespace Reporting
             ' terms also trip this, and so does an empty term, because zero of zero letters counts
             ' as a full match.
             If Passes <> 0 Then
-                For _rowIndex = 1 To Column
+                For _rowIndex = 1 To TermCount
                     If _rowIndex Mod 8 = 0 Then
-                        ' Polls every eighth row because the pairwise check grows with Column
+                        ' Polls every eighth row because the pairwise check grows with TermCount
                         ' squared.
                         ChartHelpers.PollForCancel()
                     End If
-                    For Height = 1 To Column
+                    For Height = 1 To TermCount
                         If _rowIndex <> Height Then
                             Digits = Len(Strings(Height))
                             Marks = 0
@@ -121,7 +121,7 @@ Namespace Reporting
 
             ' ReDim clears every mark before this pass.
             ReDim Markers(Bolt)
-            For _rowIndex = 1 To Column
+            For _rowIndex = 1 To TermCount
                 ' A key is marked when every one of its letters occurs in at least one requested
                 ' term. The Exit For leaves Marks below Digits, so the key stays unmarked.
                 For Height = 1 To Weld

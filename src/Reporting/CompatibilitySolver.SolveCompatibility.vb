@@ -5,7 +5,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
 
         Call ResetNotes()
         Beam = 1
-        If Sample < 4 Then Bay = Sample Else Bay = 4
+        If FactorCount < 4 Then Bay = FactorCount Else Bay = 4
         ReDim Areas(Strand), Faces(Strand), Groups(Strand), Pressures(Strand), Angles(Strand), Locations(Strand), Codes(Strand), Thicknesses(Strand), Headers(Strand)
 
         Tier = 0 : Suffix = Format : Call BuildDesign() : If Len(_errorMessage) > 0 Then Return
@@ -13,7 +13,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
         Call BuildSegmentTable() : Tick = 1 : Bucket = 0 : Call ProcessNotes() : If Len(_errorMessage) > 0 Then Return
 
         Description = Prefix
-        Pitch = Column
+        Pitch = TermCount
 
         Dim terms(Pitch) As String
         Dim termCodes(Pitch) As Integer
@@ -144,7 +144,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
             Call ProcessNotes() : If Len(_errorMessage) > 0 Then Return
 
             Description = Suffix
-            Pitch = Column
+            Pitch = TermCount
             ReDim terms(Pitch)
             ReDim termCodes(Pitch)
             For Run = 1 To Pitch

@@ -93,7 +93,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private Marks As Integer
     Private Version As Integer
     Private Ids() As Integer
-    Private Basis As Integer
+    Private FitErrorCode As Integer
     Private Choices() As Integer
     Private Shift As Integer
     Private Kind As Integer
@@ -125,7 +125,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private Notes As String
     Private Revision As Integer
     Private Ratio As Double
-    Private Cycle As Integer
+    Private MaxPasses As Integer
     Private Turn As Integer
     Private Pivot As Integer
     Private Lane As Integer
@@ -145,19 +145,19 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private Gap As Double
     Private Bound As Integer
     Private Span As Integer
-    Private Column As Integer
+    Private TermCount As Integer
     Private Row As Integer
-    Private Quantity As Integer
+    Private PassesUsed As Integer
     Private Hits As Integer
     Private CellCount As Integer
     Private CoefficientBound As Integer
     Private Pairs() As Integer
     Private Edges() As Integer
     Private Pitch As Integer
-    Private Sample As Integer
+    Private FactorCount As Integer
     Private Bias As Integer
     Private Weights() As Integer
-    Private Plate As Integer
+    Private ReactionBound As Integer
     Private Rib As Integer
     Private Deck As Integer
     Private Grade As Integer
