@@ -15,7 +15,7 @@ Namespace Reporting
     Private Sub BuildDesign()
       StyleMapper.AppendLine(_panel.RichTextBox_Notes, _messages(33))
       ReDim Offsets(0)
-      ReDim Weights(7)
+      ReDim FactorLevels(7)
       ReDim Counts(7)
       ReDim Pairs(7)
       ReDim Orders(7)
@@ -58,7 +58,7 @@ Namespace Reporting
             End If
             If Brackets(Checks) = 1 Then
               Shift2 = Shift2 + 1
-              PatternTables.UpdateFactorsLoop(FactorCount, Lane, Factors, Weights, Entries, Matrix)
+              PatternTables.UpdateFactorsLoop(FactorCount, Lane, Factors, FactorLevels, Entries, Matrix)
             End If
           End If
         End If
@@ -72,16 +72,16 @@ Namespace Reporting
 
       Turn = 0
       For Group = 1 To FactorCount
-        If Weights(Group) > Turn Then Turn = Weights(Group)
+        If FactorLevels(Group) > Turn Then Turn = FactorLevels(Group)
       Next
 
       ReDim Cells(FactorCount, Turn)
 
       For Group = 1 To FactorCount
-        Span = Weights(Group)
+        Span = FactorLevels(Group)
         ' Every factor needs at least two levels; otherwise the message names the factor number
         ' and the build stops.
-        If Weights(Group) < 2 Then
+        If FactorLevels(Group) < 2 Then
           _errorMessage = _messages(72) & Microsoft.VisualBasic.Strings.Format(Group, "")
           Return
         End If
@@ -138,17 +138,17 @@ Namespace Reporting
       Weld = Bolt - 1
       ' Bound is the product of (levels + 1). Levels 2 and 3 give 3 * 4 = 12.
       For _rowIndex = 1 To FactorCount
-        Bound = Bound * (Weights(_rowIndex) + 1)
+        Bound = Bound * (FactorLevels(_rowIndex) + 1)
       Next
 
       If FactorCount > 1 Then
         For Sides = 2 To FactorCount
-          If Weights(Sides) > 0 Then
+          If FactorLevels(Sides) > 0 Then
             Pairs(Sides) = 1
             ' Pairs(Sides) is the product of (levels + 1) over earlier factors. Levels 2, 3, 4
             ' give Pairs(2) = 3 and Pairs(3) = 12.
             For Rounding = 1 To Sides - 1
-              Pairs(Sides) = Pairs(Sides) * (Weights(Rounding) + 1)
+              Pairs(Sides) = Pairs(Sides) * (FactorLevels(Rounding) + 1)
             Next
           End If
         Next

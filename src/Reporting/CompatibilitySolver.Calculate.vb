@@ -217,10 +217,10 @@ L2:
                 ' Bit (Height - 1) of _rowIndex picks factor Height, so each _rowIndex from 1 to
                 ' Weld names one combination of factors. Its count is the product of (levels - 1)
                 ' over the chosen factors, and its label joins the letters A, B, C and so on.
-                ' Example: with Weights 3 and 4, index 1 gives A = 2, index 2 gives B = 3, and
+                ' Example: with FactorLevels 3 and 4, index 1 gives A = 2, index 2 gives B = 3, and
                 ' index 3 gives AB = 6.
                 If (_rowIndex And 2 ^ (Height - 1)) > 0 Then
-                    Cursor = Cursor * (Weights(Height) - 1)
+                    Cursor = Cursor * (FactorLevels(Height) - 1)
                     Signature &= Chr(64 + Height)
                 End If
             Next

@@ -18,7 +18,7 @@ Namespace Reporting
 			CellCount = 1
 			' CellCount is the number of cells. For factors with 2 and 3 categories it is 6.
 			For Group = 1 To FactorCount
-				CellCount = CellCount * Weights(Group)
+				CellCount = CellCount * FactorLevels(Group)
 			Next Group
 
 			'Initialize memory
@@ -32,7 +32,7 @@ Namespace Reporting
 			'Create the Condition Matricies and CellCount
 			CellCount = 1
 			For Group = 1 To FactorCount
-				CellCount = CellCount * Weights(Group)
+				CellCount = CellCount * FactorLevels(Group)
 				Counts(Group) = 1
 				Orders(Group) = 1
 			Next Group
@@ -67,7 +67,7 @@ Namespace Reporting
 
 			Bias = 1
 			For Group = 1 To FactorCount
-				Bias = Bias * Weights(Group)
+				Bias = Bias * FactorLevels(Group)
 				Counts(Group) = 1
 			Next Group
 			For _rowIndex = 1 To Bias
@@ -112,7 +112,7 @@ Namespace Reporting
 				' This advances the last factor fastest, while AdvanceCounters advances the first
 				' factor fastest. Both orders still visit every cell once.
 				For Group = FactorCount To 1 Step -1
-					If Counts(Group) < Weights(Group) Then
+					If Counts(Group) < FactorLevels(Group) Then
 						Counts(Group) = Counts(Group) + 1
 						For Level = Group + 1 To FactorCount
 							Counts(Level) = 1
@@ -142,7 +142,7 @@ Namespace Reporting
 			For Group = 1 To FactorCount
 				' This counts every level per factor plus level 0. For factors with 2 and 3
 				' categories it gives 3 * 4 = 12 entries.
-				Bias = Bias * (Weights(Group) + 1)
+				Bias = Bias * (FactorLevels(Group) + 1)
 				Counts(Group) = 0
 			Next Group
 		End Sub
@@ -153,7 +153,7 @@ Namespace Reporting
 			'  number of categories for factor i it is reset to 1 and the next factor is incremented.
 			For Group = 1 To FactorCount
 				Counts(Group) = Counts(Group) + 1
-				If Counts(Group) <= Weights(Group) Then
+				If Counts(Group) <= FactorLevels(Group) Then
 					' No carry is needed, so the loop ends here.
 					Group = FactorCount + 1
 				Else
@@ -192,7 +192,7 @@ Namespace Reporting
 				If Brackets(Checks) > 0 Then
 					ProcDataHelpers.LoadRowValuesOrBlank(Checks, Chord, Values, Entries, Grade)
 					For Group = 1 To FactorCount
-						Counts(Group) = PatternTables.ComputeGroupStatistic(Entries(Factors(Group).Var.VarNo), Weights(Group), Group, Factors(Group).Var.DataType, Cells)
+						Counts(Group) = PatternTables.ComputeGroupStatistic(Entries(Factors(Group).Var.VarNo), FactorLevels(Group), Group, Factors(Group).Var.DataType, Cells)
 					Next Group
 					PatternTables.ComputeLinearSum(FactorCount, Counts, Pairs, Retries)
 					' Without a weight column, each row counts as 1.

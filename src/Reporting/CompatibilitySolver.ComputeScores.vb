@@ -50,7 +50,7 @@ Namespace Reporting
                         If InStr(Text, Chr(Height + 64)) > 0 Then
                             Orders(Height) = 1
                             Counts(Height) = 1
-                            Rib = Rib * Weights(Height)
+                            Rib = Rib * FactorLevels(Height)
                         Else
                             Counts(Height) = 0
                             Orders(Height) = 0
@@ -71,7 +71,7 @@ Namespace Reporting
                                     If InStr(Token, Chr(Height + 64)) > 0 Then
                                         Extents(Height) = 1
                                         Sizes(Height) = 1
-                                        Deck = Deck * Weights(Height)
+                                        Deck = Deck * FactorLevels(Height)
                                     Else
                                         Sizes(Height) = 0
                                         Extents(Height) = 0
@@ -90,11 +90,11 @@ Namespace Reporting
                                     If Selected = Stage Then
                                         Loads(Shift) = Loads(Shift) - Ceiling
                                     End If
-                                    PatternTables.AdvanceCombinationInt(FactorCount, Weights, Sizes, Extents)
+                                    PatternTables.AdvanceCombinationInt(FactorCount, FactorLevels, Sizes, Extents)
                                 Next
                             End If
                         Next
-                        PatternTables.AdvanceCombinationInt(FactorCount, Weights, Counts, Orders)
+                        PatternTables.AdvanceCombinationInt(FactorCount, FactorLevels, Counts, Orders)
                     Next
                 End If
             Next
@@ -113,7 +113,7 @@ Namespace Reporting
                     Rib = 1
                     For Height = 1 To FactorCount
                         If InStr(Text, Chr(Height + 64)) > 0 Then
-                            Rib = Rib * Weights(Height)
+                            Rib = Rib * FactorLevels(Height)
                             Orders(Height) = 1
                             Counts(Height) = 1
                         Else
@@ -140,16 +140,16 @@ Namespace Reporting
                                         Sizes(Height) = Counts(Height)
                                         workCounts(Height) = Counts(Height)
                                         ' Gap is the product of w × (w − 2) over Chunk's factors.
-                                        ' Weights 3 and 4 give 3 × 1 × 4 × 2 = 24. Any factor with
+                                        ' FactorLevels 3 and 4 give 3 × 1 × 4 × 2 = 24. Any factor with
                                         ' weight 2 or less sets Gap to 0, and that sub-term adds
                                         ' nothing.
-                                        If Weights(Height) > 2 Then
-                                            Gap = Gap * Weights(Height) * (Weights(Height) - 2)
+                                        If FactorLevels(Height) > 2 Then
+                                            Gap = Gap * FactorLevels(Height) * (FactorLevels(Height) - 2)
                                         Else
                                             Gap = 0
                                         End If
                                     Else
-                                        Deck = Deck * Weights(Height)
+                                        Deck = Deck * FactorLevels(Height)
                                         workCounts(Height) = 1
                                         Sizes(Height) = 0
                                         Extents(Height) = 0
@@ -164,7 +164,7 @@ Namespace Reporting
                                             Forces(Retries) = Forces(Retries) + Gap / Ratios(Starts(Kind))
                                         End If
                                     End If
-                                    AdvanceCounters(FactorCount, Weights, Sizes, Extents, workCounts)
+                                    AdvanceCounters(FactorCount, FactorLevels, Sizes, Extents, workCounts)
                                 Next
                             End If
                         Next
@@ -172,7 +172,7 @@ Namespace Reporting
                         ' taken. With a sum of 8, Delta 10 and CellCount 3: 18 / 9 = 2, root 1.414.
                         Forces(Retries) = (Forces(Retries) + Delta) / CellCount / CellCount
                         Forces(Retries) = Sqrt(Forces(Retries))
-                        PatternTables.AdvanceCombinationInt(FactorCount, Weights, Counts, Orders)
+                        PatternTables.AdvanceCombinationInt(FactorCount, FactorLevels, Counts, Orders)
                     Next
                 End If
             Next

@@ -97,20 +97,20 @@ Partial Friend NotInheritable Class CompatibilitySolver
 
 
         ' Compute Sum of the products of levels
-        Bin = 1
+        LevelProduct = 1
         For Height = 1 To FactorCount
-            If Weights(Height) <= 0 Then
+            If FactorLevels(Height) <= 0 Then
                 FitErrorCode = 4
                 Exit Sub
             Else
-                ' Bin is the full cell count. Weights 2, 3 and 4 give 24 cells, which must not
+                ' LevelProduct is the full cell count. FactorLevels 2, 3 and 4 give 24 cells, which must not
                 ' exceed CellCount.
-                Bin = Bin * Weights(Height)
+                LevelProduct = LevelProduct * FactorLevels(Height)
             End If
         Next Height
 
 
-        If Bin > CellCount Then
+        If LevelProduct > CellCount Then
             FitErrorCode = 2
             Exit Sub
         End If
@@ -122,7 +122,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
 
         ' Adjust the Lambda Vector Ted
         ' Get Sum of the Lambdas and Sum of Ted
-        For _rowIndex = 1 To Bin
+        For _rowIndex = 1 To LevelProduct
             If Profiles(_rowIndex) < 0.0# Or Ratios(_rowIndex) < 0.0# Then
                 FitErrorCode = 4
                 Exit Sub
@@ -141,7 +141,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
         ' Profiles total of 100 over a Ratios total of 50 doubles each entry.
         Shear = Shear / Eccentricity
 
-        For _rowIndex = 1 To Bin
+        For _rowIndex = 1 To LevelProduct
             Ratios(_rowIndex) = Shear * Ratios(_rowIndex)
         Next _rowIndex
 
@@ -155,7 +155,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
 
 
             ' Load configuration of levels in VECY
-            Bin = 1
+            LevelProduct = 1
 
 
             ' Check cell numbers
@@ -180,9 +180,9 @@ Partial Friend NotInheritable Class CompatibilitySolver
                     Exit Sub
                 End If
                 Flags(Checks) = -1
-                Bin = Bin * Weights(Checks)
+                LevelProduct = LevelProduct * FactorLevels(Checks)
             Next Height
-            If Bin > CoefficientBound Then
+            If LevelProduct > CoefficientBound Then
                 FitErrorCode = 2
                 Exit Sub
             End If
@@ -190,7 +190,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
             ' Lengths holds each term's 1-based start offset in Reactions. With level products of
             ' 6 and then 4, the terms start at 1 and 7, and Chain ends at 11.
             Lengths(_rowIndex) = Chain
-            Chain = Chain + Bin
+            Chain = Chain + LevelProduct
         Next _rowIndex
 
         'Put combinations of design variables in VARS
@@ -206,7 +206,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
             For Height = 1 To FactorCount
                 Ids(Height) = Grid(Height, _rowIndex)
             Next Height
-            AccumulateTerms(FactorCount, Profiles, Reactions, Lengths(_rowIndex), CellCount, ReactionBound, Weights, Ids)
+            AccumulateTerms(FactorCount, Profiles, Reactions, Lengths(_rowIndex), CellCount, ReactionBound, FactorLevels, Ids)
         Next _rowIndex
 
         ChartHelpers.PollForCancel()
@@ -217,8 +217,8 @@ Partial Friend NotInheritable Class CompatibilitySolver
                 For Height = 1 To FactorCount
                     Ids(Height) = Grid(Height, _rowIndex)
                 Next Height
-                AccumulateTerms(FactorCount, Ratios, Coefficients, 1, CellCount, CoefficientBound, Weights, Ids)
-                ComputeCorrectionTerms(FactorCount, Ratios, Coefficients, Reactions, Lengths(_rowIndex), CellCount, CoefficientBound, ReactionBound, Weights, Ids, Axial)
+                AccumulateTerms(FactorCount, Ratios, Coefficients, 1, CellCount, CoefficientBound, FactorLevels, Ids)
+                ComputeCorrectionTerms(FactorCount, Ratios, Coefficients, Reactions, Lengths(_rowIndex), CellCount, CoefficientBound, ReactionBound, FactorLevels, Ids, Axial)
             Next _rowIndex
             Deflections(Checks) = Axial
             ' Iteration stops at the first pass whose accumulated Axial falls below Ratio, and

@@ -156,7 +156,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private Pitch As Integer
     Private FactorCount As Integer
     Private Bias As Integer
-    Private Weights() As Integer
+    Private FactorLevels() As Integer
     Private ReactionBound As Integer
     Private Rib As Integer
     Private Deck As Integer
@@ -220,7 +220,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private Rule As Integer
     Private Ruler As Integer
     Private Shelf As Integer
-    Private Bin As Integer
+    Private LevelProduct As Integer
     Private Factor As Double
     Private Seq As Integer
     Private Delta As Double
