@@ -70,7 +70,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
 
         MaxPasses = CInt(SpecialFunctions.ToDouble2(PanelObjects(21).V(0)))
         Strand = CInt(SpecialFunctions.ToDouble2(PanelObjects(26).V(0)))
-        Ratio = RangeSolver.ClampValue(PanelObjects(23).V(0), 0, 10000000)
+        ConvergenceLimit = RangeSolver.ClampValue(PanelObjects(23).V(0), 0, 10000000)
         Depth = RangeSolver.ClampValue(PanelObjects(28).V(0), 0, 1)
         Seq = CInt(PanelObjects(29).V(0))
 

@@ -36,8 +36,8 @@ Namespace Reporting
 				Counts(Group) = 1
 				Orders(Group) = 1
 			Next Group
-			ReDim Profiles(CellCount)
-			ReDim Ratios(CellCount)
+			ReDim ObservedCells(CellCount)
+			ReDim FittedCells(CellCount)
 			ReDim Starts(Bound)
 			Delta = 0
 			For Run = 1 To CellCount
@@ -54,13 +54,13 @@ Namespace Reporting
 					_errorMessage = _messages(71) + _errorMessage + _messages(73)
 					Exit Sub
 				End If
-				Profiles(Run) = _weights(Retries)
+				ObservedCells(Run) = _weights(Retries)
 
 				If _weights(Retries) > 0 Then
 					Delta = Delta + 1 / _weights(Retries)
 				End If
 
-				Ratios(Run) = 1
+				FittedCells(Run) = 1
 				Starts(Retries) = Run
 				AdvanceCounters()
 			Next Run
@@ -173,9 +173,9 @@ Namespace Reporting
 				PatternTables.ComputeLinearSum(FactorCount, Counts, Pairs, Retries)
 
 				If Beam = 2 Then
-					_weights(Retries) = Ratios(Run)
+					_weights(Retries) = FittedCells(Run)
 				Else
-					_weights(Retries) = Profiles(Run)
+					_weights(Retries) = ObservedCells(Run)
 				End If
 
 				Offsets(Retries) = 1

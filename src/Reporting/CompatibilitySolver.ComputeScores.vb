@@ -12,14 +12,14 @@ Namespace Reporting
 
             Beam = 2
 
-            ' Snapshot Ratios and Profiles for indexes 0 to CellCount before the two calls below, so
+            ' Snapshot FittedCells and ObservedCells for indexes 0 to CellCount before the two calls below, so
             ' the loop at the end can put them back.
             ReDim lastProfiles(CellCount)
             ReDim lastRatios(CellCount)
 
             For Run = 0 To CellCount
-                lastRatios(Run) = Ratios(Run)
-                lastProfiles(Run) = Profiles(Run)
+                lastRatios(Run) = FittedCells(Run)
+                lastProfiles(Run) = ObservedCells(Run)
             Next
 
             ComputeDistribution()
@@ -160,8 +160,8 @@ Namespace Reporting
                                     If Gap > 0 Then
                                         If Gauge <> 0 Then
                                             Forces(Retries) = Forces(Retries) + Gap / _weights(Kind)
-                                        ElseIf Ratios(Starts(Kind)) > 0.0000000001 Then
-                                            Forces(Retries) = Forces(Retries) + Gap / Ratios(Starts(Kind))
+                                        ElseIf FittedCells(Starts(Kind)) > 0.0000000001 Then
+                                            Forces(Retries) = Forces(Retries) + Gap / FittedCells(Starts(Kind))
                                         End If
                                     End If
                                     AdvanceCounters(FactorCount, FactorLevels, Sizes, Extents, workCounts)
@@ -191,8 +191,8 @@ Namespace Reporting
             For Run = 1 To CellCount
                 PatternTables.ComputeLinearSum(FactorCount, Counts, Pairs, Retries)
                 _weights(Retries) = lastProfiles(Run)
-                Profiles(Run) = lastProfiles(Run)
-                Ratios(Run) = lastRatios(Run)
+                ObservedCells(Run) = lastProfiles(Run)
+                FittedCells(Run) = lastRatios(Run)
                 AdvanceCounters()
             Next
 

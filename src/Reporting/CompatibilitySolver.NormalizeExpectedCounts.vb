@@ -3,7 +3,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private Sub ProcessNotes()
         Prefix = Suffix
         StyleMapper.AppendLine(_panel.RichTextBox_Notes, _messages(36) & StringTable.ReadString(50523) & Prefix)
-        CoefficientBound = CellCount
+        FittedMarginBound = CellCount
         TermCount = 0
         ListSamples.RemoveAllOccurrences(Prefix, StringTable.ReadString(50523))
         Prefix = UCase(Prefix)
@@ -28,10 +28,10 @@ Partial Friend NotInheritable Class CompatibilitySolver
             End If
         Next _rowIndex
 
-        ReactionBound = TermCount * CellCount + TermCount
-        Reactions = New Double(ReactionBound) {}
-        Coefficients = New Double(CoefficientBound) {}
-        Deflections = New Double(MaxPasses) {}
+        ObservedMarginBound = TermCount * CellCount + TermCount
+        ObservedMargins = New Double(ObservedMarginBound) {}
+        FittedMargin = New Double(FittedMarginBound) {}
+        PassDeviations = New Double(MaxPasses) {}
 
         Lengths = New Integer(TermCount) {}
         Ids = New Integer(FactorCount) {}
@@ -69,8 +69,8 @@ Partial Friend NotInheritable Class CompatibilitySolver
         For _rowIndex = 1 To CellCount
             ' Torque is the Pearson X-squared sum of (observed - expected)^2 / expected, and Limit
             ' is the G-squared sum of observed * ln(observed / expected), doubled below.
-            Torque = Torque + (Profiles(_rowIndex) - Ratios(_rowIndex)) ^ 2.0# / Ratios(_rowIndex)
-            Limit = Limit + Profiles(_rowIndex) * Math.Log(Profiles(_rowIndex) / Ratios(_rowIndex))
+            Torque = Torque + (ObservedCells(_rowIndex) - FittedCells(_rowIndex)) ^ 2.0# / FittedCells(_rowIndex)
+            Limit = Limit + ObservedCells(_rowIndex) * Math.Log(ObservedCells(_rowIndex) / FittedCells(_rowIndex))
         Next _rowIndex
 
         Limit = Limit * 2.0#
@@ -123,12 +123,12 @@ Partial Friend NotInheritable Class CompatibilitySolver
         ' Adjust the Lambda Vector Ted
         ' Get Sum of the Lambdas and Sum of Ted
         For _rowIndex = 1 To LevelProduct
-            If Profiles(_rowIndex) < 0.0# Or Ratios(_rowIndex) < 0.0# Then
+            If ObservedCells(_rowIndex) < 0.0# Or FittedCells(_rowIndex) < 0.0# Then
                 FitErrorCode = 4
                 Exit Sub
             End If
-            Shear = Shear + Profiles(_rowIndex)
-            Eccentricity = Eccentricity + Ratios(_rowIndex)
+            Shear = Shear + ObservedCells(_rowIndex)
+            Eccentricity = Eccentricity + FittedCells(_rowIndex)
         Next _rowIndex
 
         If Eccentricity = 0.0# Then
@@ -137,12 +137,12 @@ Partial Friend NotInheritable Class CompatibilitySolver
         End If
 
 
-        ' The ratio of the totals rescales every Ratios entry so that its sum matches Profiles. A
-        ' Profiles total of 100 over a Ratios total of 50 doubles each entry.
+        ' The ratio of the totals rescales every FittedCells entry so that its sum matches ObservedCells. A
+        ' ObservedCells total of 100 over a FittedCells total of 50 doubles each entry.
         Shear = Shear / Eccentricity
 
         For _rowIndex = 1 To LevelProduct
-            Ratios(_rowIndex) = Shear * Ratios(_rowIndex)
+            FittedCells(_rowIndex) = Shear * FittedCells(_rowIndex)
         Next _rowIndex
 
         ' Put combination of variable choices in STAR
@@ -182,12 +182,12 @@ Partial Friend NotInheritable Class CompatibilitySolver
                 Flags(Checks) = -1
                 LevelProduct = LevelProduct * FactorLevels(Checks)
             Next Height
-            If LevelProduct > CoefficientBound Then
+            If LevelProduct > FittedMarginBound Then
                 FitErrorCode = 2
                 Exit Sub
             End If
 
-            ' Lengths holds each term's 1-based start offset in Reactions. With level products of
+            ' Lengths holds each term's 1-based start offset in ObservedMargins. With level products of
             ' 6 and then 4, the terms start at 1 and 7, and Chain ends at 11.
             Lengths(_rowIndex) = Chain
             Chain = Chain + LevelProduct
@@ -197,7 +197,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
         Span = _rowIndex - 1
         ' Span is the number of terms read: Exit For leaves _rowIndex on the first empty column,
         ' and a full loop leaves it at TermCount + 1.
-        If Chain > ReactionBound + 1 Then
+        If Chain > ObservedMarginBound + 1 Then
             FitErrorCode = 2
             Exit Sub
         End If
@@ -206,24 +206,24 @@ Partial Friend NotInheritable Class CompatibilitySolver
             For Height = 1 To FactorCount
                 Ids(Height) = Grid(Height, _rowIndex)
             Next Height
-            AccumulateTerms(FactorCount, Profiles, Reactions, Lengths(_rowIndex), CellCount, ReactionBound, FactorLevels, Ids)
+            AccumulateTerms(FactorCount, ObservedCells, ObservedMargins, Lengths(_rowIndex), CellCount, ObservedMarginBound, FactorLevels, Ids)
         Next _rowIndex
 
         ChartHelpers.PollForCancel()
 
         For Checks = 1 To MaxPasses
-            Axial = 0
+            MaxDeviation = 0
             For _rowIndex = 1 To Span
                 For Height = 1 To FactorCount
                     Ids(Height) = Grid(Height, _rowIndex)
                 Next Height
-                AccumulateTerms(FactorCount, Ratios, Coefficients, 1, CellCount, CoefficientBound, FactorLevels, Ids)
-                ComputeCorrectionTerms(FactorCount, Ratios, Coefficients, Reactions, Lengths(_rowIndex), CellCount, CoefficientBound, ReactionBound, FactorLevels, Ids, Axial)
+                AccumulateTerms(FactorCount, FittedCells, FittedMargin, 1, CellCount, FittedMarginBound, FactorLevels, Ids)
+                ComputeCorrectionTerms(FactorCount, FittedCells, FittedMargin, ObservedMargins, Lengths(_rowIndex), CellCount, FittedMarginBound, ObservedMarginBound, FactorLevels, Ids, MaxDeviation)
             Next _rowIndex
-            Deflections(Checks) = Axial
-            ' Iteration stops at the first pass whose accumulated Axial falls below Ratio, and
+            PassDeviations(Checks) = MaxDeviation
+            ' Iteration stops at the first pass whose accumulated MaxDeviation falls below ConvergenceLimit, and
             ' PassesUsed records that pass number.
-            If Axial < Ratio Then
+            If MaxDeviation < ConvergenceLimit Then
                 PassesUsed = Checks
                 Exit Sub
             End If

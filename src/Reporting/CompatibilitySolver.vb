@@ -53,7 +53,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private Zone As Integer
     Private Phase As Integer
     Private Load As Double
-    Private Deflections() As Double
+    Private PassDeviations() As Double
     Private Cursor As Integer
     Private Bands() As Integer
     Private Ranks() As Integer
@@ -75,7 +75,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private Heading As String
     Private Comment As String
     Private Sides As Integer
-    Private Ratios() As Double
+    Private FittedCells() As Double
     Private _errorMessage As String
     Private Weight As Double
     Private Spans() As Double
@@ -118,13 +118,13 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private Stage As Integer
     Private Loops As Integer
     Private Remark As String
-    Private Reactions() As Double
+    Private ObservedMargins() As Double
     Private Repeat As Integer
     Private Orders() As Integer
     Private Extents() As Integer
     Private Notes As String
     Private Revision As Integer
-    Private Ratio As Double
+    Private ConvergenceLimit As Double
     Private MaxPasses As Integer
     Private Turn As Integer
     Private Pivot As Integer
@@ -150,14 +150,14 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private PassesUsed As Integer
     Private Hits As Integer
     Private CellCount As Integer
-    Private CoefficientBound As Integer
+    Private FittedMarginBound As Integer
     Private Pairs() As Integer
     Private Edges() As Integer
     Private Pitch As Integer
     Private FactorCount As Integer
     Private Bias As Integer
     Private FactorLevels() As Integer
-    Private ReactionBound As Integer
+    Private ObservedMarginBound As Integer
     Private Rib As Integer
     Private Deck As Integer
     Private Grade As Integer
@@ -226,7 +226,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private Delta As Double
     Private Run As Integer
     Private Chunk As Integer
-    Private Profiles() As Double
+    Private ObservedCells() As Double
     Private Starts() As Integer
     Private Text As String
     Private Token As String
@@ -241,7 +241,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private Lines() As String
     Private Category As String
     Private Rounding As Integer
-    Private Coefficients() As Double
+    Private FittedMargin() As Double
     Private Markers() As Integer
     Private Sweep As Integer
     Private Window As Integer
@@ -253,7 +253,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private Values() As Values.ValueType
     Private Shear As Double
     Private Torque As Double
-    Private Axial As Double
+    Private MaxDeviation As Double
     Private Eccentricity As Double
     Private Brackets() As Integer
     Private Header As String
