@@ -11,19 +11,19 @@ Partial Friend NotInheritable Class CompatibilitySolver
         If Alignment = 1 Then
             _errorMessage = _messages(60) & StringTable.ReadString(50523) & Tag & StringTable.ReadString(50523) & _messages(61)
         ElseIf Alignment = 2 Then
-            _errorMessage = _messages(62) & StringTable.ReadString(50523) & Strings(Height) & StringTable.ReadString(50523) & _messages(63) & StringTable.ReadString(50523) & Strings(_rowIndex)
+            _errorMessage = _messages(62) & StringTable.ReadString(50523) & TermStrings(Height) & StringTable.ReadString(50523) & _messages(63) & StringTable.ReadString(50523) & TermStrings(_rowIndex)
         End If
         ' Arrays are allocated only after Solve reports no error.
         If Len(_errorMessage) > 0 Then Exit Sub
-        Grid = New Integer(FactorCount, TermCount) {}
+        TermFactors = New Integer(FactorCount, TermCount) {}
         For _rowIndex = 1 To TermCount
-            Digits = Len(Strings(_rowIndex))
+            Digits = Len(TermStrings(_rowIndex))
             If Digits > 0 Then
                 For Height = 1 To Digits
                     ' Letters map to variable numbers, with "A" as 1 and "B" as 2. Characters past
                     ' position FactorCount are dropped.
-                    Checks = Asc(Mid(Strings(_rowIndex), Height, 1)) - 64
-                    If Height <= FactorCount Then Grid(Height, _rowIndex) = Checks
+                    Checks = Asc(Mid(TermStrings(_rowIndex), Height, 1)) - 64
+                    If Height <= FactorCount Then TermFactors(Height, _rowIndex) = Checks
                 Next Height
             End If
         Next _rowIndex
@@ -33,7 +33,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
         FittedMargin = New Double(FittedMarginBound) {}
         PassDeviations = New Double(MaxPasses) {}
 
-        Lengths = New Integer(TermCount) {}
+        TermOffsets = New Integer(TermCount) {}
         Ids = New Integer(FactorCount) {}
         Flags = New Integer(FactorCount) {}
 
@@ -46,8 +46,8 @@ Partial Friend NotInheritable Class CompatibilitySolver
         Call ComputeGoodnessOfFit()
         'Compute the X-Squared and G-Squared
 
-        Curves(Tier) = Torque 'CS
-        Stiffness(Tier) = Limit 'G
+        Curves(Tier) = PearsonChiSquare 'CS
+        Stiffness(Tier) = LikelihoodRatioChiSquare 'G
         If Prefix > StringTable.ReadString(50523) Then
             Aliases(Tier) = Prefix
         Else
@@ -63,17 +63,17 @@ Partial Friend NotInheritable Class CompatibilitySolver
 
         '   Computes the X-Squared and the G-Squared.
 
-        Limit = 0
-        Torque = 0
+        LikelihoodRatioChiSquare = 0
+        PearsonChiSquare = 0
 
         For _rowIndex = 1 To CellCount
-            ' Torque is the Pearson X-squared sum of (observed - expected)^2 / expected, and Limit
+            ' PearsonChiSquare is the Pearson X-squared sum of (observed - expected)^2 / expected, and LikelihoodRatioChiSquare
             ' is the G-squared sum of observed * ln(observed / expected), doubled below.
-            Torque = Torque + (ObservedCells(_rowIndex) - FittedCells(_rowIndex)) ^ 2.0# / FittedCells(_rowIndex)
-            Limit = Limit + ObservedCells(_rowIndex) * Math.Log(ObservedCells(_rowIndex) / FittedCells(_rowIndex))
+            PearsonChiSquare = PearsonChiSquare + (ObservedCells(_rowIndex) - FittedCells(_rowIndex)) ^ 2.0# / FittedCells(_rowIndex)
+            LikelihoodRatioChiSquare = LikelihoodRatioChiSquare + ObservedCells(_rowIndex) * Math.Log(ObservedCells(_rowIndex) / FittedCells(_rowIndex))
         Next _rowIndex
 
-        Limit = Limit * 2.0#
+        LikelihoodRatioChiSquare = LikelihoodRatioChiSquare * 2.0#
 
     End Sub
 
@@ -117,7 +117,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
 
 
         Shear = 0
-        Eccentricity = 0
+        FittedTotal = 0
 
 
         ' Adjust the Lambda Vector Ted
@@ -128,10 +128,10 @@ Partial Friend NotInheritable Class CompatibilitySolver
                 Exit Sub
             End If
             Shear = Shear + ObservedCells(_rowIndex)
-            Eccentricity = Eccentricity + FittedCells(_rowIndex)
+            FittedTotal = FittedTotal + FittedCells(_rowIndex)
         Next _rowIndex
 
-        If Eccentricity = 0.0# Then
+        If FittedTotal = 0.0# Then
             FitErrorCode = 4
             Exit Sub
         End If
@@ -139,17 +139,17 @@ Partial Friend NotInheritable Class CompatibilitySolver
 
         ' The ratio of the totals rescales every FittedCells entry so that its sum matches ObservedCells. A
         ' ObservedCells total of 100 over a FittedCells total of 50 doubles each entry.
-        Shear = Shear / Eccentricity
+        Shear = Shear / FittedTotal
 
         For _rowIndex = 1 To LevelProduct
             FittedCells(_rowIndex) = Shear * FittedCells(_rowIndex)
         Next _rowIndex
 
         ' Put combination of variable choices in STAR
-        If TermCount <= 0 Or Grid(1, 1) = 0 Then Exit Sub
-        Chain = 1
+        If TermCount <= 0 Or TermFactors(1, 1) = 0 Then Exit Sub
+        NextTermOffset = 1
         For _rowIndex = 1 To TermCount
-            If Grid(1, _rowIndex) = 0 Then
+            If TermFactors(1, _rowIndex) = 0 Then
                 Exit For
             End If
 
@@ -164,7 +164,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
             Next Height
 
             For Height = 1 To FactorCount
-                Checks = Grid(Height, _rowIndex)
+                Checks = TermFactors(Height, _rowIndex)
                 If Checks = 0 Then
                     Exit For
                 End If
@@ -187,26 +187,26 @@ Partial Friend NotInheritable Class CompatibilitySolver
                 Exit Sub
             End If
 
-            ' Lengths holds each term's 1-based start offset in ObservedMargins. With level products of
-            ' 6 and then 4, the terms start at 1 and 7, and Chain ends at 11.
-            Lengths(_rowIndex) = Chain
-            Chain = Chain + LevelProduct
+            ' TermOffsets holds each term's 1-based start offset in ObservedMargins. With level products of
+            ' 6 and then 4, the terms start at 1 and 7, and NextTermOffset ends at 11.
+            TermOffsets(_rowIndex) = NextTermOffset
+            NextTermOffset = NextTermOffset + LevelProduct
         Next _rowIndex
 
         'Put combinations of design variables in VARS
         Span = _rowIndex - 1
         ' Span is the number of terms read: Exit For leaves _rowIndex on the first empty column,
         ' and a full loop leaves it at TermCount + 1.
-        If Chain > ObservedMarginBound + 1 Then
+        If NextTermOffset > ObservedMarginBound + 1 Then
             FitErrorCode = 2
             Exit Sub
         End If
 
         For _rowIndex = 1 To Span
             For Height = 1 To FactorCount
-                Ids(Height) = Grid(Height, _rowIndex)
+                Ids(Height) = TermFactors(Height, _rowIndex)
             Next Height
-            AccumulateTerms(FactorCount, ObservedCells, ObservedMargins, Lengths(_rowIndex), CellCount, ObservedMarginBound, FactorLevels, Ids)
+            AccumulateTerms(FactorCount, ObservedCells, ObservedMargins, TermOffsets(_rowIndex), CellCount, ObservedMarginBound, FactorLevels, Ids)
         Next _rowIndex
 
         ChartHelpers.PollForCancel()
@@ -215,10 +215,10 @@ Partial Friend NotInheritable Class CompatibilitySolver
             MaxDeviation = 0
             For _rowIndex = 1 To Span
                 For Height = 1 To FactorCount
-                    Ids(Height) = Grid(Height, _rowIndex)
+                    Ids(Height) = TermFactors(Height, _rowIndex)
                 Next Height
                 AccumulateTerms(FactorCount, FittedCells, FittedMargin, 1, CellCount, FittedMarginBound, FactorLevels, Ids)
-                ComputeCorrectionTerms(FactorCount, FittedCells, FittedMargin, ObservedMargins, Lengths(_rowIndex), CellCount, FittedMarginBound, ObservedMarginBound, FactorLevels, Ids, MaxDeviation)
+                ComputeCorrectionTerms(FactorCount, FittedCells, FittedMargin, ObservedMargins, TermOffsets(_rowIndex), CellCount, FittedMarginBound, ObservedMarginBound, FactorLevels, Ids, MaxDeviation)
             Next _rowIndex
             PassDeviations(Checks) = MaxDeviation
             ' Iteration stops at the first pass whose accumulated MaxDeviation falls below ConvergenceLimit, and

@@ -66,7 +66,7 @@ Namespace Reporting
             Next
             TermCount = Height + 1
             ' Index 0 stays unused, and terms fill 1 to TermCount.
-            ReDim Strings(TermCount)
+            ReDim TermStrings(TermCount)
             Height = 1
             ' This is the highest letter allowed. FactorCount 4 gives "D", and Chr(n + 64) maps 1 to
             ' "A".
@@ -76,7 +76,7 @@ Namespace Reporting
                 If Tag = StringTable.ReadString(37484) Then
                     Height = Height + 1
                 ElseIf Tag >= StringTable.ReadString(2962) And Tag <= Notes Then
-                    Strings(Height) = Strings(Height) & Tag
+                    TermStrings(Height) = TermStrings(Height) & Tag
                 Else
                     ' Alignment 1 means an unexpected character was found. Any character outside
                     ' the range that is not a separator stops the parse.
@@ -87,8 +87,8 @@ Namespace Reporting
             ' Sorting each term's letters makes equal letter sets compare the same.
             If Passes <> 0 Then
                 For _rowIndex = 1 To TermCount
-                    Strings(_rowIndex) = Trim(Strings(_rowIndex))
-                    ArraySorter.SortStringChars(Strings(_rowIndex))
+                    TermStrings(_rowIndex) = Trim(TermStrings(_rowIndex))
+                    ArraySorter.SortStringChars(TermStrings(_rowIndex))
                 Next
             End If
             ' Any term whose letters all occur in another term sets Alignment to 2. Two identical
@@ -103,10 +103,10 @@ Namespace Reporting
                     End If
                     For Height = 1 To TermCount
                         If _rowIndex <> Height Then
-                            Digits = Len(Strings(Height))
+                            Digits = Len(TermStrings(Height))
                             Marks = 0
                             For Checks = 1 To Digits
-                                If InStr(Strings(_rowIndex), Mid(Strings(Height), Checks, 1), CompareMethod.Binary) > 0 Then
+                                If InStr(TermStrings(_rowIndex), Mid(TermStrings(Height), Checks, 1), CompareMethod.Binary) > 0 Then
                                     Marks = Marks + 1
                                 End If
                             Next
@@ -128,7 +128,7 @@ Namespace Reporting
                     Digits = Len(Keys(Height))
                     Marks = 0
                     For Checks = 1 To Digits
-                        If InStr(Strings(_rowIndex), Mid(Keys(Height), Checks, 1), CompareMethod.Binary) <= 0 Then
+                        If InStr(TermStrings(_rowIndex), Mid(Keys(Height), Checks, 1), CompareMethod.Binary) <= 0 Then
                             Exit For
                         End If
                         Marks = Marks + 1

@@ -21,7 +21,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
             ' Cancel is polled every 8 terms to keep the UI responsive without polling on every
             ' step.
             If Run Mod 8 = 0 Then ChartHelpers.PollForCancel()
-            terms(Run) = Strings(Run)
+            terms(Run) = TermStrings(Run)
             For Height = 1 To Weld
                 If terms(Run) = Keys(Height) Then termCodes(Run) = Height : Exit For
             Next Height
@@ -148,7 +148,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
             ReDim terms(Pitch)
             ReDim termCodes(Pitch)
             For Run = 1 To Pitch
-                terms(Run) = Strings(Run)
+                terms(Run) = TermStrings(Run)
                 For Height = 1 To Weld
                     If terms(Run) = Keys(Height) Then termCodes(Run) = Height : Exit For
                 Next Height

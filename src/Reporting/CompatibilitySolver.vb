@@ -43,7 +43,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private _weights() As Double
     Private Area As Double
     Private Segments As Integer
-    Private Grid(,) As Integer
+    Private TermFactors(,) As Integer
     Private Offsets() As Integer
     Private Start As Integer
     Private [End] As Integer
@@ -85,7 +85,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
     ''' </summary>
     Private _panel As ZENDEZO.PanelFrm
     Private Keys() As String
-    Private Limit As Double
+    Private LikelihoodRatioChiSquare As Double
     Private ElementKind As Reporting2.HeType
     Private Tolerance As Double
     Private Reach As Double
@@ -110,7 +110,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private Code As Integer
     Private Ordinal As Integer
     Private Slot As Integer
-    Private Lengths() As Integer
+    Private TermOffsets() As Integer
     Private Bucket As Integer
     Private Stiffness() As Double
     Private Inertia As Double
@@ -179,7 +179,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private Ply As Integer
     Private Cell As Integer
     Private Shears() As Double
-    Private Chain As Integer
+    Private NextTermOffset As Integer
     Private Strain As Double
     Private Stress As Double
     Private Curves() As Double
@@ -230,7 +230,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private Starts() As Integer
     Private Text As String
     Private Token As String
-    Private Strings() As String
+    Private TermStrings() As String
     Private Threshold As Integer
     Private Stack As Integer
     Private Intensity As Double
@@ -252,9 +252,9 @@ Partial Friend NotInheritable Class CompatibilitySolver
     ''' </summary>
     Private Values() As Values.ValueType
     Private Shear As Double
-    Private Torque As Double
+    Private PearsonChiSquare As Double
     Private MaxDeviation As Double
-    Private Eccentricity As Double
+    Private FittedTotal As Double
     Private Brackets() As Integer
     Private Header As String
     Private Ordinates() As Double
