@@ -51,7 +51,7 @@ Namespace Reporting
         ''' <summary>
         ''' One plot of kind kind (0 to 3) against model column column, with its panel and edit slots.
         ''' </summary>
-        Private Sub PlotVariable(ByVal column As Integer, ByVal LastVar As Integer, ByVal panelIndex As Integer, ByVal editIndex As Integer, ByVal plotSize As Integer)
+        Private Sub PlotVariable(ByVal column As Integer, ByVal kind As Integer, ByVal panelIndex As Integer, ByVal editIndex As Integer, ByVal plotSize As Integer)
             ' Stand-in: the first commit holds no part of these plots and nothing beside their callers says which values each kind plots.
             Throw New NotSupportedException("AreaCalculator.PlotVariable")
         End Sub
