@@ -173,7 +173,7 @@ Namespace Reporting
                             ' back to the row number.
                             FontName = CStr(CellMatrix(rowIndex, _chartParams.SubgroupSize + 1))
                             If (FontName > "") Then
-                                ColumnNames(_chartParams.obscount) = ProcDataHelpers.FormatValue(FontName, RowFactors(1))
+                                ColumnNames(_chartParams.obscount) = ProcDataHelpers.FormatValue(FontName, LabelVarFactors(1))
                             Else
                                 ColumnNames(_chartParams.obscount) = Format(rowIndex, "")
                             End If
@@ -183,7 +183,7 @@ Namespace Reporting
                         If (_chartParams.PointLabelVar > 0) Then
                             FontName = CStr(CellMatrix(rowIndex, _chartParams.SubgroupSize + 2))
                             If (FontName > "") Then
-                                RowNames(_chartParams.obscount) = ProcDataHelpers.FormatValue(FontName, TreatmentFactors(1))
+                                RowNames(_chartParams.obscount) = ProcDataHelpers.FormatValue(FontName, PointLabelVarFactors(1))
                             Else
                                 RowNames(_chartParams.obscount) = ""
                             End If
@@ -350,7 +350,7 @@ Namespace Reporting
                                 If (_chartParams.LabelVar > 0) Then
                                     FontName = CStr(Cells(_chartParams.LabelVar))
                                     If (FontName > "") Then
-                                        ColumnNames(_chartParams.obscount) = ProcDataHelpers.FormatValue(FontName, RowFactors(1))
+                                        ColumnNames(_chartParams.obscount) = ProcDataHelpers.FormatValue(FontName, LabelVarFactors(1))
                                     Else
                                         ColumnNames(_chartParams.obscount) = Format(CurrentRow, "")
                                     End If
@@ -360,7 +360,7 @@ Namespace Reporting
                                 If (_chartParams.PointLabelVar > 0) Then
                                     FontName = CStr(Cells(_chartParams.PointLabelVar))
                                     If (FontName > "") Then
-                                        RowNames(_chartParams.obscount) = ProcDataHelpers.FormatValue(FontName, TreatmentFactors(1))
+                                        RowNames(_chartParams.obscount) = ProcDataHelpers.FormatValue(FontName, PointLabelVarFactors(1))
                                     Else
                                         RowNames(_chartParams.obscount) = ""
                                     End If

@@ -38,13 +38,13 @@ Partial Friend NotInheritable Class ControlChartBuilder
                         Subtitle = StringTable.ReadString(1018398) + CStr(_chartParams.ChartRows.First) + StringTable.ReadString(946523) + CStr(_chartParams.ChartRows.Last)
 
                     Else
-                        ' OutputPath follows the last row number with no separator.
-                        Subtitle = StringTable.ReadString(1018398) + CStr(_chartParams.ChartRows.First) + StringTable.ReadString(946523) + CStr(_chartParams.ChartRows.Last) + OutputPath
+                        ' CalcRowsText follows the last row number with no separator.
+                        Subtitle = StringTable.ReadString(1018398) + CStr(_chartParams.ChartRows.First) + StringTable.ReadString(946523) + CStr(_chartParams.ChartRows.Last) + CalcRowsText
 
                     End If
                 Else
 
-                    Subtitle = OutputPath
+                    Subtitle = CalcRowsText
 
                 End If
                 HeaderStyle.FirstSectionTitle = 1
@@ -66,7 +66,7 @@ Partial Friend NotInheritable Class ControlChartBuilder
                     Else
 
                         Title = StringTable.ReadString(1018398) + CStr(_chartParams.CalcRows.rFirst(CurrentSubgroup)) _
-                            + StringTable.ReadString(946523) + CStr(_chartParams.CalcRows.RLast(CurrentSubgroup)) & OutputPath
+                            + StringTable.ReadString(946523) + CStr(_chartParams.CalcRows.RLast(CurrentSubgroup)) & CalcRowsText
 
                     End If
                 Else
@@ -74,9 +74,9 @@ Partial Friend NotInheritable Class ControlChartBuilder
                     If (_chartParams.StageType = 1) Then
                         ' The subgroup number is appended as text, so subgroup 3 ends the title
                         ' with "3".
-                        Title = OutputPath & StringTable.ReadString(946955) & CurrentSubgroup
+                        Title = CalcRowsText & StringTable.ReadString(946955) & CurrentSubgroup
                     Else
-                        Title = OutputPath
+                        Title = CalcRowsText
                     End If
 
                 End If
@@ -103,15 +103,15 @@ Partial Friend NotInheritable Class ControlChartBuilder
                     Else
 
                         Title = StringTable.ReadString(1018398) + CStr(_chartParams.CalcRows.rFirst(CurrentSubgroup)) _
-                            + StringTable.ReadString(946523) + CStr(_chartParams.CalcRows.RLast(CurrentSubgroup)) + OutputPath
+                            + StringTable.ReadString(946523) + CStr(_chartParams.CalcRows.RLast(CurrentSubgroup)) + CalcRowsText
 
                     End If
 
                 Else
                     If (_chartParams.StageType = 1) Then
-                        Title = OutputPath & StringTable.ReadString(946955) & CurrentSubgroup
+                        Title = CalcRowsText & StringTable.ReadString(946955) & CurrentSubgroup
                     Else
-                        Title = OutputPath
+                        Title = CalcRowsText
                     End If
                 End If
 

@@ -53,8 +53,8 @@ Namespace Reporting
             _chartParams.ChartRows.N = CInt(SpecialFunctions.ToDouble2(PanelObjects(163).V(0)))
             _chartParams.ReportSubTitle = CStr(PanelObjects(42).V(0))
             _chartParams.PlotSubtitle = CStr(PanelObjects(43).V(0))
-            OutputPath = ""
-            HeightPixels = ProcDataHelpers.GetNonEmptyRowCount()
+            CalcRowsText = ""
+            DataRowCount = ProcDataHelpers.GetNonEmptyRowCount()
             _chartParams.InputType = CInt(PanelObjects(207).V(0))
             Harmonic = 0
             Label = ""
@@ -63,30 +63,30 @@ Namespace Reporting
             ' column (SubgroupType 0) or from a fixed size read from item 211.
             If _chartParams.InputType = 0 Then
                 _chartParams.RespVar = SpecParser.ParseSingleIndex(0, PanelObjects(208).V(0))
-                ReDim ColumnFactors(1)
-                ProcDataHelpers.InitializeFactors(PanelObjects(208).V(0), 0, 0, [Step], ColumnFactors)
-                PrintCopies = 0
-                ' InitializeFactors returns the number of parsed factors in [Step].
-                ' ColumnFactors(1) is read only when that count is positive; otherwise RespVar
+                ReDim RespVarFactors(1)
+                ProcDataHelpers.InitializeFactors(PanelObjects(208).V(0), 0, 0, RespVarCount, RespVarFactors)
+                RespLastRow = 0
+                ' InitializeFactors returns the number of parsed factors in RespVarCount.
+                ' RespVarFactors(1) is read only when that count is positive; otherwise RespVar
                 ' keeps the index from ParseSingleIndex.
-                If [Step] > 0 Then
-                    _chartParams.RespVar = ColumnFactors(1).Var.VarNo
-                    _chartParams.RespVarFormat = ColumnFactors(1).Var.Format
-                    _chartParams.RespVarDataType = ColumnFactors(1).Var.DataType
-                    PrintCopies = ProcDataHelpers.FindLastFilledRow(_chartParams.RespVar, HeightPixels)
-                    Label = ColumnFactors(1).VarNameLabel
+                If RespVarCount > 0 Then
+                    _chartParams.RespVar = RespVarFactors(1).Var.VarNo
+                    _chartParams.RespVarFormat = RespVarFactors(1).Var.Format
+                    _chartParams.RespVarDataType = RespVarFactors(1).Var.DataType
+                    RespLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RespVar, DataRowCount)
+                    Label = RespVarFactors(1).VarNameLabel
                 End If
                 _chartParams.SubgroupType = CInt(PanelObjects(225).V(0))
                 If _chartParams.SubgroupType = 0 Then
                     _chartParams.SubgroupVar = SpecParser.ParseSingleIndex(0, PanelObjects(209).V(0))
-                    ReDim LevelFactors(1)
-                    ProcDataHelpers.InitializeFactors(PanelObjects(209).V(0), 0, 0, Iterations, LevelFactors)
-                    PrintQuality = 0
-                    If Iterations > 0 Then
-                        _chartParams.SubgroupVar = LevelFactors(1).Var.VarNo
-                        _chartParams.SubgroupVarFormat = LevelFactors(1).Var.Format
-                        _chartParams.SubgroupVarDataType = LevelFactors(1).Var.DataType
-                        PrintQuality = ProcDataHelpers.FindLastFilledRow(_chartParams.SubgroupVar, HeightPixels)
+                    ReDim SubgroupVarFactors(1)
+                    ProcDataHelpers.InitializeFactors(PanelObjects(209).V(0), 0, 0, SubgroupVarCount, SubgroupVarFactors)
+                    SubgroupLastRow = 0
+                    If SubgroupVarCount > 0 Then
+                        _chartParams.SubgroupVar = SubgroupVarFactors(1).Var.VarNo
+                        _chartParams.SubgroupVarFormat = SubgroupVarFactors(1).Var.Format
+                        _chartParams.SubgroupVarDataType = SubgroupVarFactors(1).Var.DataType
+                        SubgroupLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.SubgroupVar, DataRowCount)
                     End If
                 Else
                     _chartParams.SubgroupSize = CInt(PanelObjects(211).V(0))
@@ -108,55 +108,55 @@ Namespace Reporting
             If _chartParams.StageType = 0 Then
                 If _chartParams.CalcRows.Method = 4 Then
                     _chartParams.KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, PanelObjects(217).V(0))
-                    ReDim CovariateFactors(1)
-                    ProcDataHelpers.InitializeFactors(PanelObjects(217).V(0), 0, 0, Counter, CovariateFactors)
-                    SeriesIndex = 0
-                    If Counter > 0 Then
-                        _chartParams.KeepRowsCalcOneVar = CovariateFactors(1).Var.VarNo
-                        _chartParams.KeepRowsCalcOneVarFormat = CovariateFactors(1).Var.Format
-                        _chartParams.KeepRowsCalcOneVarDataType = CovariateFactors(1).Var.DataType
-                        SeriesIndex = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, HeightPixels)
+                    ReDim KeepOneVarFactors(1)
+                    ProcDataHelpers.InitializeFactors(PanelObjects(217).V(0), 0, 0, KeepOneVarCount, KeepOneVarFactors)
+                    KeepOneLastRow = 0
+                    If KeepOneVarCount > 0 Then
+                        _chartParams.KeepRowsCalcOneVar = KeepOneVarFactors(1).Var.VarNo
+                        _chartParams.KeepRowsCalcOneVarFormat = KeepOneVarFactors(1).Var.Format
+                        _chartParams.KeepRowsCalcOneVarDataType = KeepOneVarFactors(1).Var.DataType
+                        KeepOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, DataRowCount)
                     End If
                     _chartParams.KeepRowsCalcOneVal = CStr(PanelObjects(218).V(0))
                 End If
                 If _chartParams.CalcRows.Method = 5 Then
                     _chartParams.RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, PanelObjects(219).V(0))
-                    ReDim ResponseFactors(1)
-                    ProcDataHelpers.InitializeFactors(PanelObjects(219).V(0), 0, 0, Total, ResponseFactors)
-                    GroupCount = 0
-                    If Total > 0 Then
-                        _chartParams.RemoveRowsCalcOneVar = ResponseFactors(1).Var.VarNo
-                        _chartParams.RemoveRowsCalcOneVarFormat = ResponseFactors(1).Var.Format
-                        _chartParams.RemoveRowsCalcOneVarDataType = ResponseFactors(1).Var.DataType
-                        GroupCount = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, HeightPixels)
+                    ReDim RemoveOneVarFactors(1)
+                    ProcDataHelpers.InitializeFactors(PanelObjects(219).V(0), 0, 0, RemoveOneVarCount, RemoveOneVarFactors)
+                    RemoveOneLastRow = 0
+                    If RemoveOneVarCount > 0 Then
+                        _chartParams.RemoveRowsCalcOneVar = RemoveOneVarFactors(1).Var.VarNo
+                        _chartParams.RemoveRowsCalcOneVarFormat = RemoveOneVarFactors(1).Var.Format
+                        _chartParams.RemoveRowsCalcOneVarDataType = RemoveOneVarFactors(1).Var.DataType
+                        RemoveOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, DataRowCount)
                     End If
                     _chartParams.RemoveRowsCalcOneVal = CStr(PanelObjects(220).V(0))
                 End If
                 ' With InputType 1, only methods 4 and 5 set RowKeepMethod to 1 and write a
-                ' description. Methods 0 to 3 leave OutputPath empty.
+                ' description. Methods 0 to 3 leave CalcRowsText empty.
                 If _chartParams.InputType = 1 Then
                     Select Case _chartParams.CalcRows.Method
                         Case 4
                             _chartParams.CalcRows.RowKeepMethod = 1
-                            OutputPath = StringTable.ReadString(946769) & CovariateFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, CovariateFactors(1))
+                            CalcRowsText = StringTable.ReadString(946769) & KeepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, KeepOneVarFactors(1))
                         Case 5
                             _chartParams.CalcRows.RowKeepMethod = 1
-                            OutputPath = StringTable.ReadString(946769) & ResponseFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, ResponseFactors(1))
+                            CalcRowsText = StringTable.ReadString(946769) & RemoveOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, RemoveOneVarFactors(1))
                     End Select
                 Else
                     Select Case _chartParams.CalcRows.Method
                         Case 0
-                            OutputPath = StringTable.ReadString(1018151)
+                            CalcRowsText = StringTable.ReadString(1018151)
                         Case 1
-                            OutputPath = CStr(StringTable.ReadString(1018190) & PanelObjects(5).V(0) & StringTable.ReadString(946523) & PanelObjects(6).V(0))
+                            CalcRowsText = CStr(StringTable.ReadString(1018190) & PanelObjects(5).V(0) & StringTable.ReadString(946523) & PanelObjects(6).V(0))
                         Case 2
-                            OutputPath = CStr(StringTable.ReadString(1018241) & PanelObjects(163).V(0) & StringTable.ReadString(946911))
+                            CalcRowsText = CStr(StringTable.ReadString(1018241) & PanelObjects(163).V(0) & StringTable.ReadString(946911))
                         Case 3
-                            OutputPath = CStr(StringTable.ReadString(1018302) & PanelObjects(163).V(0) & StringTable.ReadString(946911))
+                            CalcRowsText = CStr(StringTable.ReadString(1018302) & PanelObjects(163).V(0) & StringTable.ReadString(946911))
                         Case 4
-                            OutputPath = StringTable.ReadString(946769) & CovariateFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, CovariateFactors(1))
+                            CalcRowsText = StringTable.ReadString(946769) & KeepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, KeepOneVarFactors(1))
                         Case 5
-                            OutputPath = StringTable.ReadString(946769) & ResponseFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, ResponseFactors(1))
+                            CalcRowsText = StringTable.ReadString(946769) & RemoveOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, RemoveOneVarFactors(1))
                     End Select
                 End If
             Else
@@ -166,48 +166,48 @@ Namespace Reporting
                 _chartParams.CalcRows.RowKeepMethod = CInt(PanelObjects(241).V(0))
                 If _chartParams.StagesSpecType = 0 Then
                     _chartParams.StageVar = SpecParser.ParseSingleIndex(0, PanelObjects(227).V(0))
-                    ReDim BlockFactors(1)
-                    ProcDataHelpers.InitializeFactors(PanelObjects(227).V(0), 0, 0, Timeout, BlockFactors)
-                    FontSize = 0
-                    If Timeout > 0 Then
-                        _chartParams.StageVar = BlockFactors(1).Var.VarNo
-                        _chartParams.StageVarFormat = BlockFactors(1).Var.Format
-                        _chartParams.StageVarDataType = BlockFactors(1).Var.DataType
-                        FontSize = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, HeightPixels)
+                    ReDim StageVarFactors(1)
+                    ProcDataHelpers.InitializeFactors(PanelObjects(227).V(0), 0, 0, StageVarCount, StageVarFactors)
+                    StageLastRow = 0
+                    If StageVarCount > 0 Then
+                        _chartParams.StageVar = StageVarFactors(1).Var.VarNo
+                        _chartParams.StageVarFormat = StageVarFactors(1).Var.Format
+                        _chartParams.StageVarDataType = StageVarFactors(1).Var.DataType
+                        StageLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, DataRowCount)
                     End If
                     _chartParams.CalcRows.Method = 7
                 Else
                     _chartParams.CalcRows.Method = 6
                 End If
                 ' This is the default description. A keep or remove rule below replaces it.
-                OutputPath = StringTable.ReadString(1018361)
+                CalcRowsText = StringTable.ReadString(1018361)
                 If _chartParams.CalcRows.RowKeepMethod = 1 Then
                     _chartParams.KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, PanelObjects(242).V(0))
-                    ReDim RandomFactors(1)
-                    ProcDataHelpers.InitializeFactors(PanelObjects(242).V(0), 0, 0, RowRuleVarCount, RandomFactors)
-                    HiddenCount = 0
-                    If RowRuleVarCount > 0 Then
-                        _chartParams.KeepRowsCalcMultVar = RandomFactors(1).Var.VarNo
-                        _chartParams.KeepRowsCalcMultVarFormat = RandomFactors(1).Var.Format
-                        _chartParams.KeepRowsCalcMultVarDataType = RandomFactors(1).Var.DataType
-                        HiddenCount = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, HeightPixels)
+                    ReDim KeepMultVarFactors(1)
+                    ProcDataHelpers.InitializeFactors(PanelObjects(242).V(0), 0, 0, KeepMultVarCount, KeepMultVarFactors)
+                    KeepMultLastRow = 0
+                    If KeepMultVarCount > 0 Then
+                        _chartParams.KeepRowsCalcMultVar = KeepMultVarFactors(1).Var.VarNo
+                        _chartParams.KeepRowsCalcMultVarFormat = KeepMultVarFactors(1).Var.Format
+                        _chartParams.KeepRowsCalcMultVarDataType = KeepMultVarFactors(1).Var.DataType
+                        KeepMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, DataRowCount)
                     End If
                     _chartParams.KeepRowsCalcMultVal = CStr(PanelObjects(243).V(0))
-                    OutputPath = StringTable.ReadString(946769) & RandomFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcMultVal, RandomFactors(1))
+                    CalcRowsText = StringTable.ReadString(946769) & KeepMultVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcMultVal, KeepMultVarFactors(1))
                 End If
                 If _chartParams.CalcRows.RowKeepMethod = 2 Then
                     _chartParams.RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, PanelObjects(244).V(0))
-                    ReDim FixedFactors(1)
-                    ProcDataHelpers.InitializeFactors(PanelObjects(244).V(0), 0, 0, Tag, FixedFactors)
-                    SelectedIndex = 0
-                    If Tag > 0 Then
-                        _chartParams.RemoveRowsCalcMultVar = FixedFactors(1).Var.VarNo
-                        _chartParams.RemoveRowsCalcMultVarFormat = FixedFactors(1).Var.Format
-                        _chartParams.RemoveRowsCalcMultVarDataType = FixedFactors(1).Var.DataType
-                        SelectedIndex = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, HeightPixels)
+                    ReDim RemoveMultVarFactors(1)
+                    ProcDataHelpers.InitializeFactors(PanelObjects(244).V(0), 0, 0, RemoveMultVarCount, RemoveMultVarFactors)
+                    RemoveMultLastRow = 0
+                    If RemoveMultVarCount > 0 Then
+                        _chartParams.RemoveRowsCalcMultVar = RemoveMultVarFactors(1).Var.VarNo
+                        _chartParams.RemoveRowsCalcMultVarFormat = RemoveMultVarFactors(1).Var.Format
+                        _chartParams.RemoveRowsCalcMultVarDataType = RemoveMultVarFactors(1).Var.DataType
+                        RemoveMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, DataRowCount)
                     End If
                     _chartParams.RemoveRowsCalcMultVal = CStr(PanelObjects(245).V(0))
-                    OutputPath = StringTable.ReadString(946769) & FixedFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcMultVal, FixedFactors(1))
+                    CalcRowsText = StringTable.ReadString(946769) & RemoveMultVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcMultVal, RemoveMultVarFactors(1))
                 End If
             End If
 
@@ -233,13 +233,13 @@ Namespace Reporting
             Generation = CInt(PanelObjects(15).V(0))
 
             ' Without stages, one fixed mean and one fixed sigma are read. With stages, per-row
-            ' ranges are read, limited by HeightPixels.
+            ' ranges are read, limited by DataRowCount.
             If _chartParams.StageType = 0 Then
                 PanelValueReader.ReadPanelCell(36, 37, 38, _chartParams.FixedMeanInt, _chartParams.fixedxbar, PanelObjects)
                 PanelValueReader.ReadPanelIndexed(Generation, 40, 41, PageCount, _chartParams.FixedSigma, PanelObjects)
             Else
-                PanelValueReader.ReadPanelRange(1, 36, 37, 38, _chartParams.FixedMeanInt, Residuals, HeightPixels, IterationLimit, PanelObjects)
-                PanelValueReader.ReadPanelRange(2, Generation, 40, 41, PageCount, Predictions, HeightPixels, ConvergenceCount, PanelObjects)
+                PanelValueReader.ReadPanelRange(1, 36, 37, 38, _chartParams.FixedMeanInt, Residuals, DataRowCount, IterationLimit, PanelObjects)
+                PanelValueReader.ReadPanelRange(2, Generation, 40, 41, PageCount, Predictions, DataRowCount, ConvergenceCount, PanelObjects)
             End If
 
             StartIndex = _chartParams.FixedMeanInt
@@ -303,27 +303,27 @@ Namespace Reporting
             ListSamples.LoadDefaultSizes(Cycle, 0)
             ' The row count is read again here because the factor lookups below use it as their
             ' search limit.
-            HeightPixels = ProcDataHelpers.GetNonEmptyRowCount()
+            DataRowCount = ProcDataHelpers.GetNonEmptyRowCount()
 
             _chartParams.LabelVar = SpecParser.ParseSingleIndex(0, PanelObjects(2).V(0))
-            ReDim RowFactors(1)
-            ProcDataHelpers.InitializeFactors(PanelObjects(2).V(0), 0, 0, EdgeCount, RowFactors)
-            MatrixColumns = 0
-            If EdgeCount > 0 Then
-                _chartParams.LabelVar = RowFactors(1).Var.VarNo
-                _chartParams.LabelVarFormat = RowFactors(1).Var.Format
-                MatrixColumns = ProcDataHelpers.FindLastFilledRow(_chartParams.LabelVar, HeightPixels)
+            ReDim LabelVarFactors(1)
+            ProcDataHelpers.InitializeFactors(PanelObjects(2).V(0), 0, 0, LabelVarCount, LabelVarFactors)
+            LastDataRow = 0
+            If LabelVarCount > 0 Then
+                _chartParams.LabelVar = LabelVarFactors(1).Var.VarNo
+                _chartParams.LabelVarFormat = LabelVarFactors(1).Var.Format
+                LastDataRow = ProcDataHelpers.FindLastFilledRow(_chartParams.LabelVar, DataRowCount)
             End If
 
             _chartParams.PointLabelVar = SpecParser.ParseSingleIndex(0, PanelObjects(228).V(0))
-            ReDim TreatmentFactors(1)
-            ProcDataHelpers.InitializeFactors(PanelObjects(228).V(0), 0, 0, RetryCount, TreatmentFactors)
-            PrintOrientation = 0
-            If RetryCount > 0 Then
-                _chartParams.PointLabelVar = TreatmentFactors(1).Var.VarNo
-                _chartParams.PointLabelVarFormat = TreatmentFactors(1).Var.Format
-                _chartParams.PointLabelVarDataType = TreatmentFactors(1).Var.DataType
-                PrintOrientation = ProcDataHelpers.FindLastFilledRow(_chartParams.PointLabelVar, HeightPixels)
+            ReDim PointLabelVarFactors(1)
+            ProcDataHelpers.InitializeFactors(PanelObjects(228).V(0), 0, 0, PointLabelVarCount, PointLabelVarFactors)
+            PointLabelLastRow = 0
+            If PointLabelVarCount > 0 Then
+                _chartParams.PointLabelVar = PointLabelVarFactors(1).Var.VarNo
+                _chartParams.PointLabelVarFormat = PointLabelVarFactors(1).Var.Format
+                _chartParams.PointLabelVarDataType = PointLabelVarFactors(1).Var.DataType
+                PointLabelLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.PointLabelVar, DataRowCount)
             End If
 
             If _chartParams.InputType = 1 Then
@@ -355,7 +355,7 @@ Namespace Reporting
                 Seed = Kind
                 ' ReDim Preserve keeps the response factors already in AllFactors(1 to NumVars).
                 ReDim Preserve AllFactors(Kind)
-                AllFactors(Kind) = RowFactors(1)
+                AllFactors(Kind) = LabelVarFactors(1)
             Else
                 Kind = _chartParams.NumVars
             End If
@@ -364,7 +364,7 @@ Namespace Reporting
                 Kind = _chartParams.NumVars + 2
                 Capacity = Kind
                 ReDim Preserve AllFactors(Kind)
-                AllFactors(Kind) = TreatmentFactors(1)
+                AllFactors(Kind) = PointLabelVarFactors(1)
             End If
 
             ReDim Names(Kind)
@@ -390,9 +390,9 @@ Namespace Reporting
                         SeriesCount = 1
                     End If
                 End If
-                MatrixRows = ProcDataHelpers.FindLastFilledRow(AllFactors(PanelIndex).Var.VarNo, HeightPixels)
-                If MatrixRows > MatrixColumns Then
-                    MatrixColumns = MatrixRows
+                VarLastRow = ProcDataHelpers.FindLastFilledRow(AllFactors(PanelIndex).Var.VarNo, DataRowCount)
+                If VarLastRow > LastDataRow Then
+                    LastDataRow = VarLastRow
                 End If
                 ChartHelpers.PollForCancel()
             Next PanelIndex
@@ -401,12 +401,12 @@ Namespace Reporting
             ' or the response column. This replaces the maximum found across all variables.
             If _chartParams.InputType = 0 Then
                 If _chartParams.SubgroupType = 0 Then
-                    MatrixColumns = ProcDataHelpers.FindLastFilledRow(_chartParams.SubgroupVar, HeightPixels)
+                    LastDataRow = ProcDataHelpers.FindLastFilledRow(_chartParams.SubgroupVar, DataRowCount)
                 Else
-                    MatrixColumns = ProcDataHelpers.FindLastFilledRow(_chartParams.RespVar, HeightPixels)
+                    LastDataRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RespVar, DataRowCount)
                 End If
             End If
-            HeightPixels = MatrixColumns
+            DataRowCount = LastDataRow
             ' With a single variable, the label takes the listed form, which is just that one
             ' name.
             If _chartParams.NumVars = 1 Then
@@ -438,7 +438,7 @@ Namespace Reporting
                 End If
             End If
 
-            _chartParams.NumRows = HeightPixels
+            _chartParams.NumRows = DataRowCount
             _chartParams.RowStart = 1
             _chartParams.RowStop = _chartParams.NumRows
             RowCount = CInt(PanelObjects(45).V(0))
@@ -462,7 +462,7 @@ Namespace Reporting
 
             ' The description is cleared so the second pass builds its own from items 8, 9, 10,
             ' 164 and 221 to 250.
-            OutputPath = ""
+            CalcRowsText = ""
             _chartParams.CalcRows.Method = CInt(PanelObjects(8).V(0))
             _chartParams.CalcRows.FirstRow = CInt(SpecialFunctions.ToDouble2(PanelObjects(9).V(0)))
             _chartParams.CalcRows.LastRow = CInt(SpecialFunctions.ToDouble2(PanelObjects(10).V(0)))
@@ -477,27 +477,27 @@ Namespace Reporting
             If _chartParams.StageType = 0 Then
                 If _chartParams.CalcRows.Method = 4 Then
                     _chartParams.KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, PanelObjects(221).V(0))
-                    ReDim CovariateFactors(1)
-                    ProcDataHelpers.InitializeFactors(PanelObjects(221).V(0), 0, 0, Counter, CovariateFactors)
-                    SeriesIndex = 0
-                    If Counter > 0 Then
-                        _chartParams.KeepRowsCalcOneVar = CovariateFactors(1).Var.VarNo
-                        _chartParams.KeepRowsCalcOneVarFormat = CovariateFactors(1).Var.Format
-                        _chartParams.KeepRowsCalcOneVarDataType = CovariateFactors(1).Var.DataType
-                        SeriesIndex = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, HeightPixels)
+                    ReDim KeepOneVarFactors(1)
+                    ProcDataHelpers.InitializeFactors(PanelObjects(221).V(0), 0, 0, KeepOneVarCount, KeepOneVarFactors)
+                    KeepOneLastRow = 0
+                    If KeepOneVarCount > 0 Then
+                        _chartParams.KeepRowsCalcOneVar = KeepOneVarFactors(1).Var.VarNo
+                        _chartParams.KeepRowsCalcOneVarFormat = KeepOneVarFactors(1).Var.Format
+                        _chartParams.KeepRowsCalcOneVarDataType = KeepOneVarFactors(1).Var.DataType
+                        KeepOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, DataRowCount)
                     End If
                     _chartParams.KeepRowsCalcOneVal = CStr(PanelObjects(222).V(0))
                 End If
                 If _chartParams.CalcRows.Method = 5 Then
                     _chartParams.RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, PanelObjects(223).V(0))
-                    ReDim ResponseFactors(1)
-                    ProcDataHelpers.InitializeFactors(PanelObjects(223).V(0), 0, 0, Total, ResponseFactors)
-                    GroupCount = 0
-                    If Total > 0 Then
-                        _chartParams.RemoveRowsCalcOneVar = ResponseFactors(1).Var.VarNo
-                        _chartParams.RemoveRowsCalcOneVarFormat = ResponseFactors(1).Var.Format
-                        _chartParams.RemoveRowsCalcOneVarDataType = ResponseFactors(1).Var.DataType
-                        GroupCount = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, HeightPixels)
+                    ReDim RemoveOneVarFactors(1)
+                    ProcDataHelpers.InitializeFactors(PanelObjects(223).V(0), 0, 0, RemoveOneVarCount, RemoveOneVarFactors)
+                    RemoveOneLastRow = 0
+                    If RemoveOneVarCount > 0 Then
+                        _chartParams.RemoveRowsCalcOneVar = RemoveOneVarFactors(1).Var.VarNo
+                        _chartParams.RemoveRowsCalcOneVarFormat = RemoveOneVarFactors(1).Var.Format
+                        _chartParams.RemoveRowsCalcOneVarDataType = RemoveOneVarFactors(1).Var.DataType
+                        RemoveOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, DataRowCount)
                     End If
                     _chartParams.RemoveRowsCalcOneVal = CStr(PanelObjects(224).V(0))
                 End If
@@ -505,72 +505,72 @@ Namespace Reporting
                     Select Case _chartParams.CalcRows.Method
                         Case 4
                             _chartParams.CalcRows.RowKeepMethod = 1
-                            OutputPath = StringTable.ReadString(946769) & CovariateFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, CovariateFactors(1))
+                            CalcRowsText = StringTable.ReadString(946769) & KeepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, KeepOneVarFactors(1))
                         Case 5
                             _chartParams.CalcRows.RowKeepMethod = 1
-                            OutputPath = StringTable.ReadString(946769) & ResponseFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, ResponseFactors(1))
+                            CalcRowsText = StringTable.ReadString(946769) & RemoveOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, RemoveOneVarFactors(1))
                     End Select
                 Else
                     Select Case _chartParams.CalcRows.Method
                         Case 0
-                            OutputPath = StringTable.ReadString(1018151)
+                            CalcRowsText = StringTable.ReadString(1018151)
                         Case 1
-                            OutputPath = CStr(StringTable.ReadString(1018190) & PanelObjects(9).V(0) & StringTable.ReadString(946523) & PanelObjects(10).V(0))
+                            CalcRowsText = CStr(StringTable.ReadString(1018190) & PanelObjects(9).V(0) & StringTable.ReadString(946523) & PanelObjects(10).V(0))
                         Case 2
-                            OutputPath = CStr(StringTable.ReadString(1018241) & PanelObjects(164).V(0) & StringTable.ReadString(946911))
+                            CalcRowsText = CStr(StringTable.ReadString(1018241) & PanelObjects(164).V(0) & StringTable.ReadString(946911))
                         Case 3
-                            OutputPath = CStr(StringTable.ReadString(1018302) & PanelObjects(164).V(0) & StringTable.ReadString(946911))
+                            CalcRowsText = CStr(StringTable.ReadString(1018302) & PanelObjects(164).V(0) & StringTable.ReadString(946911))
                         Case 4
-                            OutputPath = StringTable.ReadString(946769) & CovariateFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, CovariateFactors(1))
+                            CalcRowsText = StringTable.ReadString(946769) & KeepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, KeepOneVarFactors(1))
                         Case 5
-                            OutputPath = StringTable.ReadString(946769) & ResponseFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, ResponseFactors(1))
+                            CalcRowsText = StringTable.ReadString(946769) & RemoveOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, RemoveOneVarFactors(1))
                     End Select
                 End If
             Else
                 _chartParams.CalcRows.RowKeepMethod = CInt(PanelObjects(246).V(0))
                 If _chartParams.StagesSpecType = 0 Then
                     _chartParams.StageVar = SpecParser.ParseSingleIndex(0, PanelObjects(227).V(0))
-                    ReDim BlockFactors(1)
-                    ProcDataHelpers.InitializeFactors(PanelObjects(227).V(0), 0, 0, Timeout, BlockFactors)
-                    FontSize = 0
-                    If Timeout > 0 Then
-                        _chartParams.StageVar = BlockFactors(1).Var.VarNo
-                        _chartParams.StageVarFormat = BlockFactors(1).Var.Format
-                        _chartParams.StageVarDataType = BlockFactors(1).Var.DataType
-                        FontSize = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, HeightPixels)
+                    ReDim StageVarFactors(1)
+                    ProcDataHelpers.InitializeFactors(PanelObjects(227).V(0), 0, 0, StageVarCount, StageVarFactors)
+                    StageLastRow = 0
+                    If StageVarCount > 0 Then
+                        _chartParams.StageVar = StageVarFactors(1).Var.VarNo
+                        _chartParams.StageVarFormat = StageVarFactors(1).Var.Format
+                        _chartParams.StageVarDataType = StageVarFactors(1).Var.DataType
+                        StageLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, DataRowCount)
                     End If
                     _chartParams.CalcRows.Method = 7
                 Else
                     _chartParams.CalcRows.Method = 6
                 End If
-                OutputPath = StringTable.ReadString(1018361)
+                CalcRowsText = StringTable.ReadString(1018361)
                 If _chartParams.CalcRows.RowKeepMethod = 1 Then
                     _chartParams.KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, PanelObjects(247).V(0))
-                    ReDim RandomFactors(1)
-                    ProcDataHelpers.InitializeFactors(PanelObjects(247).V(0), 0, 0, RowRuleVarCount, RandomFactors)
-                    HiddenCount = 0
-                    If RowRuleVarCount > 0 Then
-                        _chartParams.KeepRowsCalcMultVar = RandomFactors(1).Var.VarNo
-                        _chartParams.KeepRowsCalcMultVarFormat = RandomFactors(1).Var.Format
-                        _chartParams.KeepRowsCalcMultVarDataType = RandomFactors(1).Var.DataType
-                        HiddenCount = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, HeightPixels)
+                    ReDim KeepMultVarFactors(1)
+                    ProcDataHelpers.InitializeFactors(PanelObjects(247).V(0), 0, 0, KeepMultVarCount, KeepMultVarFactors)
+                    KeepMultLastRow = 0
+                    If KeepMultVarCount > 0 Then
+                        _chartParams.KeepRowsCalcMultVar = KeepMultVarFactors(1).Var.VarNo
+                        _chartParams.KeepRowsCalcMultVarFormat = KeepMultVarFactors(1).Var.Format
+                        _chartParams.KeepRowsCalcMultVarDataType = KeepMultVarFactors(1).Var.DataType
+                        KeepMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, DataRowCount)
                     End If
                     _chartParams.KeepRowsCalcMultVal = CStr(PanelObjects(248).V(0))
-                    OutputPath = StringTable.ReadString(946769) & RandomFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcMultVal, RandomFactors(1))
+                    CalcRowsText = StringTable.ReadString(946769) & KeepMultVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcMultVal, KeepMultVarFactors(1))
                 End If
                 If _chartParams.CalcRows.RowKeepMethod = 2 Then
                     _chartParams.RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, PanelObjects(249).V(0))
-                    ReDim FixedFactors(1)
-                    ProcDataHelpers.InitializeFactors(PanelObjects(249).V(0), 0, 0, Tag, FixedFactors)
-                    SelectedIndex = 0
-                    If Tag > 0 Then
-                        _chartParams.RemoveRowsCalcMultVar = FixedFactors(1).Var.VarNo
-                        _chartParams.RemoveRowsCalcMultVarFormat = FixedFactors(1).Var.Format
-                        _chartParams.RemoveRowsCalcMultVarDataType = FixedFactors(1).Var.DataType
-                        SelectedIndex = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, HeightPixels)
+                    ReDim RemoveMultVarFactors(1)
+                    ProcDataHelpers.InitializeFactors(PanelObjects(249).V(0), 0, 0, RemoveMultVarCount, RemoveMultVarFactors)
+                    RemoveMultLastRow = 0
+                    If RemoveMultVarCount > 0 Then
+                        _chartParams.RemoveRowsCalcMultVar = RemoveMultVarFactors(1).Var.VarNo
+                        _chartParams.RemoveRowsCalcMultVarFormat = RemoveMultVarFactors(1).Var.Format
+                        _chartParams.RemoveRowsCalcMultVarDataType = RemoveMultVarFactors(1).Var.DataType
+                        RemoveMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, DataRowCount)
                     End If
                     _chartParams.RemoveRowsCalcMultVal = CStr(PanelObjects(250).V(0))
-                    OutputPath = StringTable.ReadString(946769) & FixedFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcMultVal, FixedFactors(1))
+                    CalcRowsText = StringTable.ReadString(946769) & RemoveMultVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcMultVal, RemoveMultVarFactors(1))
                 End If
             End If
 

@@ -103,18 +103,18 @@ Partial Friend NotInheritable Class ControlChartBuilder
     Private Precision As Integer
     Private MeanShift As Double
     Private StdShift As Double
-    Private RowFactors() As Factors.FactorType
-    Private ColumnFactors() As Factors.FactorType
-    Private LevelFactors() As Factors.FactorType
-    Private TreatmentFactors() As Factors.FactorType
-    Private BlockFactors() As Factors.FactorType
+    Private LabelVarFactors() As Factors.FactorType
+    Private RespVarFactors() As Factors.FactorType
+    Private SubgroupVarFactors() As Factors.FactorType
+    Private PointLabelVarFactors() As Factors.FactorType
+    Private StageVarFactors() As Factors.FactorType
     Private NestedFactors() As Factors.FactorType
-    Private CovariateFactors() As Factors.FactorType
-    Private ResponseFactors() As Factors.FactorType
+    Private KeepOneVarFactors() As Factors.FactorType
+    Private RemoveOneVarFactors() As Factors.FactorType
     Private InteractionFactors() As Factors.FactorType
     Private SplitFactors() As Factors.FactorType
-    Private RandomFactors() As Factors.FactorType
-    Private FixedFactors() As Factors.FactorType
+    Private KeepMultVarFactors() As Factors.FactorType
+    Private RemoveMultVarFactors() As Factors.FactorType
     Private OrderedFactors() As Factors.FactorType
     Private SelectedFactors() As Factors.FactorType
     Private Baseline As Double
@@ -126,33 +126,33 @@ Partial Friend NotInheritable Class ControlChartBuilder
     Private ConvergenceCount As Integer
     Private StartIndex As Integer
     Private EndIndex As Integer
-    Private OutputPath As String
+    Private CalcRowsText As String
     Private SortOrder() As Integer
     Private RankOrder() As Integer
     Private LeftPosition As Integer
     Private TopPosition As Integer
     Private WidthPixels As Integer
-    Private HeightPixels As Integer
+    Private DataRowCount As Integer
     Private AspectRatio As Double
-    Private MatrixRows As Integer
+    Private VarLastRow As Integer
     Private MatrixPrint As MatrixPrintHelpers.MatPrintType
-    Private MatrixColumns As Integer
-    Private PrintCopies As Integer
-    Private PrintQuality As Integer
-    Private PrintOrientation As Integer
-    Private FontSize As Integer
+    Private LastDataRow As Integer
+    Private RespLastRow As Integer
+    Private SubgroupLastRow As Integer
+    Private PointLabelLastRow As Integer
+    Private StageLastRow As Integer
     Private IndentLevel As Integer
     Private LabelTexts() As String
     Private MarkerCount As Integer
     Private Caption As String
     Private MinBound As Double
     Private MaxBound As Double
-    Private SeriesIndex As Integer
-    Private GroupCount As Integer
+    Private KeepOneLastRow As Integer
+    Private RemoveOneLastRow As Integer
     Private ItemCount As Integer
     Private VisibleCount As Integer
-    Private HiddenCount As Integer
-    Private SelectedIndex As Integer
+    Private KeepMultLastRow As Integer
+    Private RemoveMultLastRow As Integer
     Private FocusIndex As Integer
     Private HoverIndex As Integer
     Private DragIndex As Integer
@@ -160,7 +160,7 @@ Partial Friend NotInheritable Class ControlChartBuilder
     Private Histogram() As Double
     Private BinCount As Integer
     Private BinWidth As Integer
-    Private EdgeCount As Integer
+    Private LabelVarCount As Integer
     Private CornerRadius As Integer
     ''' <summary>
     ''' Inside this class the bare names Padding, Cursor and Label mean these fields in expressions.
@@ -171,20 +171,17 @@ Partial Friend NotInheritable Class ControlChartBuilder
     Private Spacing As Integer
     Private Indent As Integer
     Private Gutter As Integer
-    ''' <summary>
-    ''' Step is a Visual Basic keyword, so this field name has to be bracketed when it is declared.
-    ''' </summary>
-    Private [Step] As Integer
-    Private Iterations As Integer
-    Private RetryCount As Integer
-    Private Timeout As Integer
+    Private RespVarCount As Integer
+    Private SubgroupVarCount As Integer
+    Private PointLabelVarCount As Integer
+    Private StageVarCount As Integer
     Private Retries As Integer
-    Private Counter As Integer
-    Private Total As Integer
+    Private KeepOneVarCount As Integer
+    Private RemoveOneVarCount As Integer
     Private Checkpoint As Integer
     Private Marker As Integer
-    Private RowRuleVarCount As Integer
-    Private Tag As Integer
+    Private KeepMultVarCount As Integer
+    Private RemoveMultVarCount As Integer
     Private Mask As Integer
     Private Code As Integer
     Private IncludeRow As Boolean
