@@ -4,8 +4,8 @@ Namespace Reporting
     Partial Friend NotInheritable Class CompatibilitySolver
 
         Private Sub ComputeScores()
-            Dim lastRatios() As Double
-            Dim lastProfiles() As Double
+            Dim lastFittedCells() As Double
+            Dim lastObservedCells() As Double
             Dim workCounts() As Integer
 
             StyleMapper.AppendLine(_panel.RichTextBox_Notes, _messages(78))
@@ -14,12 +14,12 @@ Namespace Reporting
 
             ' Snapshot FittedCells and ObservedCells for indexes 0 to CellCount before the two calls below, so
             ' the loop at the end can put them back.
-            ReDim lastProfiles(CellCount)
-            ReDim lastRatios(CellCount)
+            ReDim lastObservedCells(CellCount)
+            ReDim lastFittedCells(CellCount)
 
             For Run = 0 To CellCount
-                lastRatios(Run) = FittedCells(Run)
-                lastProfiles(Run) = ObservedCells(Run)
+                lastFittedCells(Run) = FittedCells(Run)
+                lastObservedCells(Run) = ObservedCells(Run)
             Next
 
             ComputeDistribution()
@@ -190,14 +190,14 @@ Namespace Reporting
 
             For Run = 1 To CellCount
                 PatternTables.ComputeLinearSum(FactorCount, Counts, Pairs, Retries)
-                _weights(Retries) = lastProfiles(Run)
-                ObservedCells(Run) = lastProfiles(Run)
-                FittedCells(Run) = lastRatios(Run)
+                _weights(Retries) = lastObservedCells(Run)
+                ObservedCells(Run) = lastObservedCells(Run)
+                FittedCells(Run) = lastFittedCells(Run)
                 AdvanceCounters()
             Next
 
-            ReDim lastProfiles(0)
-            ReDim lastRatios(0)
+            ReDim lastObservedCells(0)
+            ReDim lastFittedCells(0)
         End Sub
 
     End Class
