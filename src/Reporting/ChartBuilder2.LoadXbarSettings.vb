@@ -80,13 +80,13 @@ Partial Friend NotInheritable Class ChartBuilder2
                 ' pattern repeats for every variable picker below.
                 ProcDataHelpers.InitializeFactors(_panelObjects(208).V(0), 0, 0, _viewWidth, _columnFactors)
 
-                _printOrientation = 0
+                _respLastRow = 0
                 If _viewWidth > 0 Then
                     _parameters.RespVar = _columnFactors(1).Var.VarNo
                     _parameters.RespVarFormat = _columnFactors(1).Var.Format
                     _parameters.RespVarDataType = _columnFactors(1).Var.DataType
 
-                    _printOrientation = ProcDataHelpers.FindLastFilledRow(_parameters.RespVar, _pageNumber)
+                    _respLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RespVar, _pageNumber)
 
                     _formulaText = _columnFactors(1).VarNameLabel
                 End If
@@ -100,12 +100,12 @@ Partial Friend NotInheritable Class ChartBuilder2
                     .SubgroupVar = SpecParser.ParseSingleIndex(0, _panelObjects(209).V(0))
                     _depthFactors = New Factors.FactorType(1) {}
                     ProcDataHelpers.InitializeFactors(_panelObjects(209).V(0), 0, 0, _viewHeight, _depthFactors)
-                    _paperSize = 0
+                    _subgroupLastRow = 0
                     If _viewHeight > 0 Then
                         _parameters.SubgroupVar = _depthFactors(1).Var.VarNo
                         _parameters.SubgroupVarFormat = _depthFactors(1).Var.Format
                         _parameters.SubgroupVarDataType = _depthFactors(1).Var.DataType
-                        _paperSize = ProcDataHelpers.FindLastFilledRow(_parameters.SubgroupVar, _pageNumber)
+                        _subgroupLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.SubgroupVar, _pageNumber)
                     End If
 
                 End With
@@ -129,12 +129,12 @@ Partial Friend NotInheritable Class ChartBuilder2
                     .KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(217).V(0))
                     _crossFactors = New Factors.FactorType(1) {}
                     ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _anchorX, _crossFactors)
-                    _rowSpacing = 0
+                    _keepOneLastRow = 0
                     If _anchorX > 0 Then
                         _parameters.KeepRowsCalcOneVar = _crossFactors(1).Var.VarNo
                         _parameters.KeepRowsCalcOneVarFormat = _crossFactors(1).Var.Format
                         _parameters.KeepRowsCalcOneVarDataType = _crossFactors(1).Var.DataType
-                        _rowSpacing = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcOneVar, _pageNumber)
+                        _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcOneVar, _pageNumber)
                     End If
 
                 End With
@@ -147,12 +147,12 @@ Partial Friend NotInheritable Class ChartBuilder2
                     .RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(219).V(0))
                     _interactionFactors = New Factors.FactorType(1) {}
                     ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _anchorY, _interactionFactors)
-                    _columnSpacing = 0
+                    _removeOneLastRow = 0
                     If _anchorY > 0 Then
                         _parameters.RemoveRowsCalcOneVar = _interactionFactors(1).Var.VarNo
                         _parameters.RemoveRowsCalcOneVarFormat = _interactionFactors(1).Var.Format
                         _parameters.RemoveRowsCalcOneVarDataType = _interactionFactors(1).Var.DataType
-                        _columnSpacing = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcOneVar, _pageNumber)
+                        _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcOneVar, _pageNumber)
                     End If
 
                 End With
@@ -208,12 +208,12 @@ Partial Friend NotInheritable Class ChartBuilder2
                     .StageVar = SpecParser.ParseSingleIndex(0, _panelObjects(227).V(0))
                     _blockFactors = New Factors.FactorType(1) {}
                     ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _scaleX, _blockFactors)
-                    _headerHeight = 0
+                    _stageLastRow = 0
                     If _scaleX > 0 Then
                         _parameters.StageVar = _blockFactors(1).Var.VarNo
                         _parameters.StageVarFormat = _blockFactors(1).Var.Format
                         _parameters.StageVarDataType = _blockFactors(1).Var.DataType
-                        _headerHeight = ProcDataHelpers.FindLastFilledRow(_parameters.StageVar, _pageNumber)
+                        _stageLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.StageVar, _pageNumber)
                     End If
 
                 End With
@@ -232,12 +232,12 @@ Partial Friend NotInheritable Class ChartBuilder2
                     .KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(242).V(0))
                     _fixedFactors = New Factors.FactorType(1) {}
                     ProcDataHelpers.InitializeFactors(_panelObjects(242).V(0), 0, 0, _clipWidth, _fixedFactors)
-                    _tickLength = 0
+                    _keepMultLastRow = 0
                     If _clipWidth > 0 Then
                         _parameters.KeepRowsCalcMultVar = _fixedFactors(1).Var.VarNo
                         _parameters.KeepRowsCalcMultVarFormat = _fixedFactors(1).Var.Format
                         _parameters.KeepRowsCalcMultVarDataType = _fixedFactors(1).Var.DataType
-                        _tickLength = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcMultVar, _pageNumber)
+                        _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcMultVar, _pageNumber)
                     End If
 
                 End With
@@ -251,12 +251,12 @@ Partial Friend NotInheritable Class ChartBuilder2
                     .RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(244).V(0))
                     _extraFactors = New Factors.FactorType(1) {}
                     ProcDataHelpers.InitializeFactors(_panelObjects(244).V(0), 0, 0, _clipHeight, _extraFactors)
-                    _gridCount = 0
+                    _removeMultLastRow = 0
                     If _clipHeight > 0 Then
                         _parameters.RemoveRowsCalcMultVar = _extraFactors(1).Var.VarNo
                         _parameters.RemoveRowsCalcMultVarFormat = _extraFactors(1).Var.Format
                         _parameters.RemoveRowsCalcMultVarDataType = _extraFactors(1).Var.DataType
-                        _gridCount = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcMultVar, _pageNumber)
+                        _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcMultVar, _pageNumber)
                     End If
 
                 End With
@@ -378,12 +378,12 @@ skiphere2:
             .PointLabelVar = SpecParser.ParseSingleIndex(0, _panelObjects(228).V(0))
             _sliceFactors = New Factors.FactorType(1) {}
             ProcDataHelpers.InitializeFactors(_panelObjects(228).V(0), 0, 0, _dpi, _sliceFactors)
-            _marginUnits = 0
+            _pointLabelLastRow = 0
             If _dpi > 0 Then
                 _parameters.PointLabelVar = _sliceFactors(1).Var.VarNo
                 _parameters.PointLabelVarFormat = _sliceFactors(1).Var.Format
                 _parameters.PointLabelVarDataType = _sliceFactors(1).Var.DataType
-                _marginUnits = ProcDataHelpers.FindLastFilledRow(_parameters.PointLabelVar, _pageNumber)
+                _pointLabelLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.PointLabelVar, _pageNumber)
             End If
 
         End With
@@ -533,12 +533,12 @@ skiphere2:
                     .KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(221).V(0))
                     _crossFactors = New Factors.FactorType(1) {}
                     ProcDataHelpers.InitializeFactors(_panelObjects(221).V(0), 0, 0, _anchorX, _crossFactors)
-                    _rowSpacing = 0
+                    _keepOneLastRow = 0
                     If _anchorX > 0 Then
                         _parameters.KeepRowsCalcOneVar = _crossFactors(1).Var.VarNo
                         _parameters.KeepRowsCalcOneVarFormat = _crossFactors(1).Var.Format
                         _parameters.KeepRowsCalcOneVarDataType = _crossFactors(1).Var.DataType
-                        _rowSpacing = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcOneVar, _pageNumber)
+                        _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcOneVar, _pageNumber)
                     End If
 
                 End With
@@ -551,12 +551,12 @@ skiphere2:
                     .RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(223).V(0))
                     _interactionFactors = New Factors.FactorType(1) {}
                     ProcDataHelpers.InitializeFactors(_panelObjects(223).V(0), 0, 0, _anchorY, _interactionFactors)
-                    _columnSpacing = 0
+                    _removeOneLastRow = 0
                     If _anchorY > 0 Then
                         _parameters.RemoveRowsCalcOneVar = _interactionFactors(1).Var.VarNo
                         _parameters.RemoveRowsCalcOneVarFormat = _interactionFactors(1).Var.Format
                         _parameters.RemoveRowsCalcOneVarDataType = _interactionFactors(1).Var.DataType
-                        _columnSpacing = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcOneVar, _pageNumber)
+                        _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcOneVar, _pageNumber)
                     End If
 
                 End With
@@ -608,12 +608,12 @@ skiphere2:
                     .StageVar = SpecParser.ParseSingleIndex(0, _panelObjects(227).V(0))
                     _blockFactors = New Factors.FactorType(1) {}
                     ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _scaleX, _blockFactors)
-                    _headerHeight = 0
+                    _stageLastRow = 0
                     If _scaleX > 0 Then
                         _parameters.StageVar = _blockFactors(1).Var.VarNo
                         _parameters.StageVarFormat = _blockFactors(1).Var.Format
                         _parameters.StageVarDataType = _blockFactors(1).Var.DataType
-                        _headerHeight = ProcDataHelpers.FindLastFilledRow(_parameters.StageVar, _pageNumber)
+                        _stageLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.StageVar, _pageNumber)
                     End If
 
                 End With
@@ -629,12 +629,12 @@ skiphere2:
                     .KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(247).V(0))
                     _fixedFactors = New Factors.FactorType(1) {}
                     ProcDataHelpers.InitializeFactors(_panelObjects(247).V(0), 0, 0, _clipWidth, _fixedFactors)
-                    _tickLength = 0
+                    _keepMultLastRow = 0
                     If _clipWidth > 0 Then
                         _parameters.KeepRowsCalcMultVar = _fixedFactors(1).Var.VarNo
                         _parameters.KeepRowsCalcMultVarFormat = _fixedFactors(1).Var.Format
                         _parameters.KeepRowsCalcMultVarDataType = _fixedFactors(1).Var.DataType
-                        _tickLength = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcMultVar, _pageNumber)
+                        _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcMultVar, _pageNumber)
 
                     End If
 
@@ -648,12 +648,12 @@ skiphere2:
                     .RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(249).V(0))
                     _extraFactors = New Factors.FactorType(1) {}
                     ProcDataHelpers.InitializeFactors(_panelObjects(249).V(0), 0, 0, _clipHeight, _extraFactors)
-                    _gridCount = 0
+                    _removeMultLastRow = 0
                     If _clipHeight > 0 Then
                         _parameters.RemoveRowsCalcMultVar = _extraFactors(1).Var.VarNo
                         _parameters.RemoveRowsCalcMultVarFormat = _extraFactors(1).Var.Format
                         _parameters.RemoveRowsCalcMultVarDataType = _extraFactors(1).Var.DataType
-                        _gridCount = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcMultVar, _pageNumber)
+                        _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcMultVar, _pageNumber)
 
                     End If
 

@@ -127,22 +127,22 @@ Namespace Reporting
 		Private _colorIndex As Integer
 		Private _matPrintSettings As MatrixPrintHelpers.MatPrintType
 		Private _printCopies As Integer ' PP
-		Private _printOrientation As Integer ' popn
-		Private _paperSize As Integer
-		Private _marginUnits As Integer
-		Private _headerHeight As Integer
+		Private _respLastRow As Integer ' popn
+		Private _subgroupLastRow As Integer
+		Private _pointLabelLastRow As Integer
+		Private _stageLastRow As Integer
 		Private _footerHeight As Integer
 		Private _footerLabels() As String ' pnames()
 		Private SubgroupCounter As Integer ' test Observation
 		Private _sheetName As String
 		Private _minPlotValue As Double
 		Private _maxPlotValue As Double
-		Private _rowSpacing As Integer
-		Private _columnSpacing As Integer
+		Private _keepOneLastRow As Integer
+		Private _removeOneLastRow As Integer
 		Private _groupSpacing As Integer
 		Private _tickCount As Integer
-		Private _tickLength As Integer
-		Private _gridCount As Integer
+		Private _keepMultLastRow As Integer
+		Private _removeMultLastRow As Integer
 		Private _binCount As Integer
 		Private _barCount As Integer
 		Private _seriesCount As Integer

@@ -76,14 +76,14 @@ Namespace Reporting
                 ReDim _secondaryFactors(1)
 
                 ProcDataHelpers.InitializeFactors(_panelObjects(208).V(0), 0, 0, _rulerStartIndex, _secondaryFactors)
-                _printHeight = 0
+                _respLastRow = 0
                 ' The parsed index from 65 is kept only when InitializeFactors finds no factor.
                 ' Otherwise the factor's column number replaces it.
                 If _rulerStartIndex > 0 Then
                     _chartParams.RespVar = _secondaryFactors(1).Var.VarNo
                     _chartParams.RespVarFormat = _secondaryFactors(1).Var.Format
                     _chartParams.RespVarDataType = _secondaryFactors(1).Var.DataType
-                    _printHeight = ProcDataHelpers.FindLastFilledRow(_chartParams.RespVar, _interactionCount)
+                    _respLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RespVar, _interactionCount)
                     _modelFormula = _secondaryFactors(1).VarNameLabel
                 End If
 
@@ -93,12 +93,12 @@ Namespace Reporting
                     ReDim _blockFactors(1)
 
                     ProcDataHelpers.InitializeFactors(_panelObjects(209).V(0), 0, 0, _sectionCount, _blockFactors)
-                    _printColumnCount = 0
+                    _subgroupLastRow = 0
                     If _sectionCount > 0 Then
                         _chartParams.SubgroupVar = _blockFactors(1).Var.VarNo
                         _chartParams.SubgroupVarFormat = _blockFactors(1).Var.Format
                         _chartParams.SubgroupVarDataType = _blockFactors(1).Var.DataType
-                        _printColumnCount = ProcDataHelpers.FindLastFilledRow(_chartParams.SubgroupVar, _interactionCount)
+                        _subgroupLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.SubgroupVar, _interactionCount)
                     End If
                 Else
                     _chartParams.SubgroupSize = _panelObjects(211).V(0)
@@ -116,12 +116,12 @@ Namespace Reporting
                     ReDim _interactionFactors(1)
 
                     ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _panelIndex, _interactionFactors)
-                    _barCount = 0
+                    _keepOneLastRow = 0
                     If _panelIndex > 0 Then
                         _chartParams.KeepRowsCalcOneVar = _interactionFactors(1).Var.VarNo
                         _chartParams.KeepRowsCalcOneVarFormat = _interactionFactors(1).Var.Format
                         _chartParams.KeepRowsCalcOneVarDataType = _interactionFactors(1).Var.DataType
-                        _barCount = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, _interactionCount)
+                        _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, _interactionCount)
                     End If
                     _chartParams.KeepRowsCalcOneVal = _panelObjects(218).V(0)
                 End If
@@ -131,12 +131,12 @@ Namespace Reporting
                     ReDim _randomFactors(1)
 
                     ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _panelCount, _randomFactors)
-                    _maxBarCount = 0
+                    _removeOneLastRow = 0
                     If _panelCount > 0 Then
                         _chartParams.RemoveRowsCalcOneVar = _randomFactors(1).Var.VarNo
                         _chartParams.RemoveRowsCalcOneVarFormat = _randomFactors(1).Var.Format
                         _chartParams.RemoveRowsCalcOneVarDataType = _randomFactors(1).Var.DataType
-                        _maxBarCount = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, _interactionCount)
+                        _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, _interactionCount)
                     End If
                     _chartParams.RemoveRowsCalcOneVal = _panelObjects(220).V(0)
                 End If
@@ -178,12 +178,12 @@ Namespace Reporting
                     ReDim _columnFactors(1)
 
                     ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _panelRows, _columnFactors)
-                    _fontSize = 0
+                    _stageLastRow = 0
                     If _panelRows > 0 Then
                         _chartParams.StageVar = _columnFactors(1).Var.VarNo
                         _chartParams.StageVarFormat = _columnFactors(1).Var.Format
                         _chartParams.StageVarDataType = _columnFactors(1).Var.DataType
-                        _fontSize = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, _interactionCount)
+                        _stageLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, _interactionCount)
                     End If
 
                     ' The panel's method value is replaced: 7 means stages come from a variable,
@@ -202,12 +202,12 @@ Namespace Reporting
                     ReDim _responseFactors(1)
 
                     ProcDataHelpers.InitializeFactors(_panelObjects(242).V(0), 0, 0, _labelIndex, _responseFactors)
-                    _gridRows = 0
+                    _keepMultLastRow = 0
                     If _labelIndex > 0 Then
                         _chartParams.KeepRowsCalcMultVar = _responseFactors(1).Var.VarNo
                         _chartParams.KeepRowsCalcMultVarFormat = _responseFactors(1).Var.Format
                         _chartParams.KeepRowsCalcMultVarDataType = _responseFactors(1).Var.DataType
-                        _gridRows = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, _interactionCount)
+                        _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, _interactionCount)
                     End If
                     _chartParams.KeepRowsCalcMultVal = _panelObjects(243).V(0)
 
@@ -219,12 +219,12 @@ Namespace Reporting
                     ReDim _signalFactors(1)
 
                     ProcDataHelpers.InitializeFactors(_panelObjects(244).V(0), 0, 0, _labelCount, _signalFactors)
-                    _seriesCount = 0
+                    _removeMultLastRow = 0
                     If _labelCount > 0 Then
                         _chartParams.RemoveRowsCalcMultVar = _signalFactors(1).Var.VarNo
                         _chartParams.RemoveRowsCalcMultVarFormat = _signalFactors(1).Var.Format
                         _chartParams.RemoveRowsCalcMultVarDataType = _signalFactors(1).Var.DataType
-                        _seriesCount = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, _interactionCount)
+                        _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, _interactionCount)
                     End If
 
                     _chartParams.RemoveRowsCalcMultVal = _panelObjects(245).V(0)
@@ -359,12 +359,12 @@ Namespace Reporting
             ReDim _rowFactors(1)
 
             ProcDataHelpers.InitializeFactors(_panelObjects(228).V(0), 0, 0, _sectionIndex, _rowFactors)
-            _printRowCount = 0
+            _pointLabelLastRow = 0
             If _sectionIndex > 0 Then
                 _chartParams.PointLabelVar = _rowFactors(1).Var.VarNo
                 _chartParams.PointLabelVarFormat = _rowFactors(1).Var.Format
                 _chartParams.PointLabelVarDataType = _rowFactors(1).Var.DataType
-                _printRowCount = ProcDataHelpers.FindLastFilledRow(_chartParams.PointLabelVar, _interactionCount)
+                _pointLabelLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.PointLabelVar, _interactionCount)
             End If
 
             If _chartParams.InputType = 1 Then        'batch
@@ -532,12 +532,12 @@ Namespace Reporting
                     ReDim _interactionFactors(1)
 
                     ProcDataHelpers.InitializeFactors(_panelObjects(221).V(0), 0, 0, _panelIndex, _interactionFactors)
-                    _barCount = 0
+                    _keepOneLastRow = 0
                     If _panelIndex > 0 Then
                         _chartParams.KeepRowsCalcOneVar = _interactionFactors(1).Var.VarNo
                         _chartParams.KeepRowsCalcOneVarFormat = _interactionFactors(1).Var.Format
                         _chartParams.KeepRowsCalcOneVarDataType = _interactionFactors(1).Var.DataType
-                        _barCount = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, _interactionCount)
+                        _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, _interactionCount)
                     End If
                     _chartParams.KeepRowsCalcOneVal = _panelObjects(222).V(0)
                 End If
@@ -547,12 +547,12 @@ Namespace Reporting
                     ReDim _randomFactors(1)
 
                     ProcDataHelpers.InitializeFactors(_panelObjects(223).V(0), 0, 0, _panelCount, _randomFactors)
-                    _maxBarCount = 0
+                    _removeOneLastRow = 0
                     If _panelCount > 0 Then
                         _chartParams.RemoveRowsCalcOneVar = _randomFactors(1).Var.VarNo
                         _chartParams.RemoveRowsCalcOneVarFormat = _randomFactors(1).Var.Format
                         _chartParams.RemoveRowsCalcOneVarDataType = _randomFactors(1).Var.DataType
-                        _maxBarCount = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, _interactionCount)
+                        _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, _interactionCount)
                     End If
                     _chartParams.RemoveRowsCalcOneVal = _panelObjects(224).V(0)
                 End If
@@ -592,12 +592,12 @@ Namespace Reporting
                     ReDim _columnFactors(1)
 
                     ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _panelRows, _columnFactors)
-                    _fontSize = 0
+                    _stageLastRow = 0
                     If _panelRows > 0 Then
                         _chartParams.StageVar = _columnFactors(1).Var.VarNo
                         _chartParams.StageVarFormat = _columnFactors(1).Var.Format
                         _chartParams.StageVarDataType = _columnFactors(1).Var.DataType
-                        _fontSize = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, _interactionCount)
+                        _stageLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, _interactionCount)
                     End If
 
                     _chartParams.CalcRows.Method = 7
@@ -612,12 +612,12 @@ Namespace Reporting
                     ReDim _responseFactors(1)
 
                     ProcDataHelpers.InitializeFactors(_panelObjects(247).V(0), 0, 0, _labelIndex, _responseFactors)
-                    _gridRows = 0
+                    _keepMultLastRow = 0
                     If _labelIndex > 0 Then
                         _chartParams.KeepRowsCalcMultVar = _responseFactors(1).Var.VarNo
                         _chartParams.KeepRowsCalcMultVarFormat = _responseFactors(1).Var.Format
                         _chartParams.KeepRowsCalcMultVarDataType = _responseFactors(1).Var.DataType
-                        _gridRows = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, _interactionCount)
+                        _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, _interactionCount)
                     End If
                     _chartParams.KeepRowsCalcMultVal = _panelObjects(248).V(0)
 
@@ -629,12 +629,12 @@ Namespace Reporting
                     ReDim _signalFactors(1)
 
                     ProcDataHelpers.InitializeFactors(_panelObjects(249).V(0), 0, 0, _labelCount, _signalFactors)
-                    _seriesCount = 0
+                    _removeMultLastRow = 0
                     If _labelCount > 0 Then
                         _chartParams.RemoveRowsCalcMultVar = _signalFactors(1).Var.VarNo
                         _chartParams.RemoveRowsCalcMultVarFormat = _signalFactors(1).Var.Format
                         _chartParams.RemoveRowsCalcMultVarDataType = _signalFactors(1).Var.DataType
-                        _seriesCount = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, _interactionCount)
+                        _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, _interactionCount)
                     End If
 
                     _chartParams.RemoveRowsCalcMultVal = _panelObjects(250).V(0)

@@ -120,10 +120,10 @@ Partial Friend NotInheritable Class ChartCalculator2
     Dim _decimalPlaces As Integer
     Dim _matrixPrintOptions As MatPrintType
     Dim _printWidth As Integer '2 tail test off, on row by row delete
-    Dim _printHeight As Integer
-    Dim _printColumnCount As Integer
-    Dim _printRowCount As Integer 'settings time series      
-    Dim _fontSize As Integer
+    Dim _respLastRow As Integer
+    Dim _subgroupLastRow As Integer
+    Dim _pointLabelLastRow As Integer 'settings time series      
+    Dim _stageLastRow As Integer
     Dim _lineCount As Integer
     Dim _legendLabels() As String
     Dim _legendOffset As Integer
@@ -131,12 +131,12 @@ Partial Friend NotInheritable Class ChartCalculator2
     Dim _chartLabel As String 'settings nonpar tab
     Dim _bubbleSize As Double
     Dim _barWidth As Double 'Nonpar
-    Dim _barCount As Integer
-    Dim _maxBarCount As Integer
+    Dim _keepOneLastRow As Integer
+    Dim _removeOneLastRow As Integer
     Dim _minBarCount As Integer
     Dim _gridColumns As Integer
-    Dim _gridRows As Integer
-    Dim _seriesCount As Integer
+    Dim _keepMultLastRow As Integer
+    Dim _removeMultLastRow As Integer
     Dim _seriesIndex As Integer
     Dim _annotationCount As Integer
     Dim _annotationIndex As Integer

@@ -57,14 +57,14 @@ Namespace Reporting
                 _xbarParams.RespVar = SpecParser.ParseSingleIndex(0, _panelObjects(208).V(0))
                 ReDim _factorsInteraction(1)
                 ProcDataHelpers.InitializeFactors(_panelObjects(208).V(0), 0, 0, _labelIndex, _factorsInteraction)
-                _printHeight = 0
+                _respLastRow = 0
                 ' Number, format and data type are taken from the factor only when one comes back.
                 ' Otherwise RespVar keeps the parsed index.
                 If _labelIndex > 0 Then
                     _xbarParams.RespVar = _factorsInteraction(1).Var.VarNo
                     _xbarParams.RespVarFormat = _factorsInteraction(1).Var.Format
                     _xbarParams.RespVarDataType = _factorsInteraction(1).Var.DataType
-                    _printHeight = ProcDataHelpers.FindLastFilledRow(_xbarParams.RespVar, _footerRowIndex)
+                    _respLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParams.RespVar, _footerRowIndex)
                     _reportTitle = _factorsInteraction(1).VarNameLabel
                 End If
                 ' SubgroupType 0 reads subgroup ids from a column; any other value uses the fixed
@@ -74,12 +74,12 @@ Namespace Reporting
                     _xbarParams.SubgroupVar = SpecParser.ParseSingleIndex(0, _panelObjects(209).V(0))
                     ReDim _factorsRandom(1)
                     ProcDataHelpers.InitializeFactors(_panelObjects(209).V(0), 0, 0, _labelCount, _factorsRandom)
-                    _printStartRow = 0
+                    _subgroupLastRow = 0
                     If _labelCount > 0 Then
                         _xbarParams.SubgroupVar = _factorsRandom(1).Var.VarNo
                         _xbarParams.SubgroupVarFormat = _factorsRandom(1).Var.Format
                         _xbarParams.SubgroupVarDataType = _factorsRandom(1).Var.DataType
-                        _printStartRow = ProcDataHelpers.FindLastFilledRow(_xbarParams.SubgroupVar, _footerRowIndex)
+                        _subgroupLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParams.SubgroupVar, _footerRowIndex)
                     End If
                 Else
                     _xbarParams.SubgroupSize = CInt(_panelObjects(211).V(0))
@@ -100,12 +100,12 @@ Namespace Reporting
                     _xbarParams.KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(217).V(0))
                     ReDim _factorsBlock(1)
                     ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _sectionCount, _factorsBlock)
-                    _legendEntryCount = 0
+                    _keepOneLastRow = 0
                     If _sectionCount > 0 Then
                         _xbarParams.KeepRowsCalcOneVar = _factorsBlock(1).Var.VarNo
                         _xbarParams.KeepRowsCalcOneVarFormat = _factorsBlock(1).Var.Format
                         _xbarParams.KeepRowsCalcOneVarDataType = _factorsBlock(1).Var.DataType
-                        _legendEntryCount = ProcDataHelpers.FindLastFilledRow(_xbarParams.KeepRowsCalcOneVar, _footerRowIndex)
+                        _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParams.KeepRowsCalcOneVar, _footerRowIndex)
                     End If
                     _xbarParams.KeepRowsCalcOneVal = CStr(_panelObjects(218).V(0))
                 End If
@@ -113,12 +113,12 @@ Namespace Reporting
                     _xbarParams.RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(219).V(0))
                     ReDim _factorsError(1)
                     ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _rulerIndex, _factorsError)
-                    _legendColumns = 0
+                    _removeOneLastRow = 0
                     If _rulerIndex > 0 Then
                         _xbarParams.RemoveRowsCalcOneVar = _factorsError(1).Var.VarNo
                         _xbarParams.RemoveRowsCalcOneVarFormat = _factorsError(1).Var.Format
                         _xbarParams.RemoveRowsCalcOneVarDataType = _factorsError(1).Var.DataType
-                        _legendColumns = ProcDataHelpers.FindLastFilledRow(_xbarParams.RemoveRowsCalcOneVar, _footerRowIndex)
+                        _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParams.RemoveRowsCalcOneVar, _footerRowIndex)
                     End If
                     _xbarParams.RemoveRowsCalcOneVal = CStr(_panelObjects(220).V(0))
                 End If
@@ -158,12 +158,12 @@ Namespace Reporting
                     _xbarParams.StageVar = SpecParser.ParseSingleIndex(0, _panelObjects(227).V(0))
                     ReDim _factorsCovariate(1)
                     ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _entryCount, _factorsCovariate)
-                    _printStartColumn = 0
+                    _stageLastRow = 0
                     If _entryCount > 0 Then
                         _xbarParams.StageVar = _factorsCovariate(1).Var.VarNo
                         _xbarParams.StageVarFormat = _factorsCovariate(1).Var.Format
                         _xbarParams.StageVarDataType = _factorsCovariate(1).Var.DataType
-                        _printStartColumn = ProcDataHelpers.FindLastFilledRow(_xbarParams.StageVar, _footerRowIndex)
+                        _stageLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParams.StageVar, _footerRowIndex)
                     End If
                     _xbarParams.CalcRows.Method = 7
                 Else
@@ -176,12 +176,12 @@ Namespace Reporting
                     _xbarParams.KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(242).V(0))
                     ReDim _factorsLevel(1)
                     ProcDataHelpers.InitializeFactors(_panelObjects(242).V(0), 0, 0, _panelCount, _factorsLevel)
-                    _markerSize = 0
+                    _keepMultLastRow = 0
                     If _panelCount > 0 Then
                         _xbarParams.KeepRowsCalcMultVar = _factorsLevel(1).Var.VarNo
                         _xbarParams.KeepRowsCalcMultVarFormat = _factorsLevel(1).Var.Format
                         _xbarParams.KeepRowsCalcMultVarDataType = _factorsLevel(1).Var.DataType
-                        _markerSize = ProcDataHelpers.FindLastFilledRow(_xbarParams.KeepRowsCalcMultVar, _footerRowIndex)
+                        _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParams.KeepRowsCalcMultVar, _footerRowIndex)
                     End If
                     _xbarParams.KeepRowsCalcMultVal = CStr(_panelObjects(243).V(0))
                     _dataSourceName = StringTable.ReadString(946769) & _factorsLevel(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_xbarParams.KeepRowsCalcMultVal, _factorsLevel(1))
@@ -190,12 +190,12 @@ Namespace Reporting
                     _xbarParams.RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(244).V(0))
                     ReDim _factorsOrder(1)
                     ProcDataHelpers.InitializeFactors(_panelObjects(244).V(0), 0, 0, _objectIndex, _factorsOrder)
-                    _markerStyle = 0
+                    _removeMultLastRow = 0
                     If _objectIndex > 0 Then
                         _xbarParams.RemoveRowsCalcMultVar = _factorsOrder(1).Var.VarNo
                         _xbarParams.RemoveRowsCalcMultVarFormat = _factorsOrder(1).Var.Format
                         _xbarParams.RemoveRowsCalcMultVarDataType = _factorsOrder(1).Var.DataType
-                        _markerStyle = ProcDataHelpers.FindLastFilledRow(_xbarParams.RemoveRowsCalcMultVar, _footerRowIndex)
+                        _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParams.RemoveRowsCalcMultVar, _footerRowIndex)
                     End If
                     _xbarParams.RemoveRowsCalcMultVal = CStr(_panelObjects(245).V(0))
                     _dataSourceName = StringTable.ReadString(946769) & _factorsOrder(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_xbarParams.RemoveRowsCalcMultVal, _factorsOrder(1))
@@ -308,12 +308,12 @@ Namespace Reporting
             _xbarParams.PointLabelVar = SpecParser.ParseSingleIndex(0, _panelObjects(228).V(0))
             ReDim _factorsNested(1)
             ProcDataHelpers.InitializeFactors(_panelObjects(228).V(0), 0, 0, _entryIndex, _factorsNested)
-            _printEndRow = 0
+            _pointLabelLastRow = 0
             If _entryIndex > 0 Then
                 _xbarParams.PointLabelVar = _factorsNested(1).Var.VarNo
                 _xbarParams.PointLabelVarFormat = _factorsNested(1).Var.Format
                 _xbarParams.PointLabelVarDataType = _factorsNested(1).Var.DataType
-                _printEndRow = ProcDataHelpers.FindLastFilledRow(_xbarParams.PointLabelVar, _footerRowIndex)
+                _pointLabelLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParams.PointLabelVar, _footerRowIndex)
             End If
             If _xbarParams.InputType = 1 Then
                 If _distanceIndex = 1 Then
@@ -475,12 +475,12 @@ Namespace Reporting
                     _xbarParams.KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(221).V(0))
                     ReDim _factorsBlock(1)
                     ProcDataHelpers.InitializeFactors(_panelObjects(221).V(0), 0, 0, _sectionCount, _factorsBlock)
-                    _legendEntryCount = 0
+                    _keepOneLastRow = 0
                     If _sectionCount > 0 Then
                         _xbarParams.KeepRowsCalcOneVar = _factorsBlock(1).Var.VarNo
                         _xbarParams.KeepRowsCalcOneVarFormat = _factorsBlock(1).Var.Format
                         _xbarParams.KeepRowsCalcOneVarDataType = _factorsBlock(1).Var.DataType
-                        _legendEntryCount = ProcDataHelpers.FindLastFilledRow(_xbarParams.KeepRowsCalcOneVar, _footerRowIndex)
+                        _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParams.KeepRowsCalcOneVar, _footerRowIndex)
                     End If
                     _xbarParams.KeepRowsCalcOneVal = CStr(_panelObjects(222).V(0))
                 End If
@@ -488,12 +488,12 @@ Namespace Reporting
                     _xbarParams.RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(223).V(0))
                     ReDim _factorsError(1)
                     ProcDataHelpers.InitializeFactors(_panelObjects(223).V(0), 0, 0, _rulerIndex, _factorsError)
-                    _legendColumns = 0
+                    _removeOneLastRow = 0
                     If _rulerIndex > 0 Then
                         _xbarParams.RemoveRowsCalcOneVar = _factorsError(1).Var.VarNo
                         _xbarParams.RemoveRowsCalcOneVarFormat = _factorsError(1).Var.Format
                         _xbarParams.RemoveRowsCalcOneVarDataType = _factorsError(1).Var.DataType
-                        _legendColumns = ProcDataHelpers.FindLastFilledRow(_xbarParams.RemoveRowsCalcOneVar, _footerRowIndex)
+                        _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParams.RemoveRowsCalcOneVar, _footerRowIndex)
                     End If
                     _xbarParams.RemoveRowsCalcOneVal = CStr(_panelObjects(224).V(0))
                 End If
@@ -529,12 +529,12 @@ Namespace Reporting
                     _xbarParams.StageVar = SpecParser.ParseSingleIndex(0, _panelObjects(227).V(0))
                     ReDim _factorsCovariate(1)
                     ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _entryCount, _factorsCovariate)
-                    _printStartColumn = 0
+                    _stageLastRow = 0
                     If _entryCount > 0 Then
                         _xbarParams.StageVar = _factorsCovariate(1).Var.VarNo
                         _xbarParams.StageVarFormat = _factorsCovariate(1).Var.Format
                         _xbarParams.StageVarDataType = _factorsCovariate(1).Var.DataType
-                        _printStartColumn = ProcDataHelpers.FindLastFilledRow(_xbarParams.StageVar, _footerRowIndex)
+                        _stageLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParams.StageVar, _footerRowIndex)
                     End If
                     _xbarParams.CalcRows.Method = 7
                 Else
@@ -545,12 +545,12 @@ Namespace Reporting
                     _xbarParams.KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(247).V(0))
                     ReDim _factorsLevel(1)
                     ProcDataHelpers.InitializeFactors(_panelObjects(247).V(0), 0, 0, _panelCount, _factorsLevel)
-                    _markerSize = 0
+                    _keepMultLastRow = 0
                     If _panelCount > 0 Then
                         _xbarParams.KeepRowsCalcMultVar = _factorsLevel(1).Var.VarNo
                         _xbarParams.KeepRowsCalcMultVarFormat = _factorsLevel(1).Var.Format
                         _xbarParams.KeepRowsCalcMultVarDataType = _factorsLevel(1).Var.DataType
-                        _markerSize = ProcDataHelpers.FindLastFilledRow(_xbarParams.KeepRowsCalcMultVar, _footerRowIndex)
+                        _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParams.KeepRowsCalcMultVar, _footerRowIndex)
                     End If
                     _xbarParams.KeepRowsCalcMultVal = CStr(_panelObjects(248).V(0))
                     _dataSourceName = StringTable.ReadString(946769) & _factorsLevel(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_xbarParams.KeepRowsCalcMultVal, _factorsLevel(1))
@@ -559,12 +559,12 @@ Namespace Reporting
                     _xbarParams.RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(249).V(0))
                     ReDim _factorsOrder(1)
                     ProcDataHelpers.InitializeFactors(_panelObjects(249).V(0), 0, 0, _objectIndex, _factorsOrder)
-                    _markerStyle = 0
+                    _removeMultLastRow = 0
                     If _objectIndex > 0 Then
                         _xbarParams.RemoveRowsCalcMultVar = _factorsOrder(1).Var.VarNo
                         _xbarParams.RemoveRowsCalcMultVarFormat = _factorsOrder(1).Var.Format
                         _xbarParams.RemoveRowsCalcMultVarDataType = _factorsOrder(1).Var.DataType
-                        _markerStyle = ProcDataHelpers.FindLastFilledRow(_xbarParams.RemoveRowsCalcMultVar, _footerRowIndex)
+                        _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParams.RemoveRowsCalcMultVar, _footerRowIndex)
                     End If
                     _xbarParams.RemoveRowsCalcMultVal = CStr(_panelObjects(250).V(0))
                     _dataSourceName = StringTable.ReadString(946769) & _factorsOrder(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_xbarParams.RemoveRowsCalcMultVal, _factorsOrder(1))

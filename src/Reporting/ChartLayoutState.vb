@@ -130,22 +130,22 @@ Partial Friend NotInheritable Class ChartLayoutState
     Private _printCopies As Integer
     Private _matrixPrintSettings As MatrixPrintHelpers.MatPrintType
     Private _printWidth As Integer
-    Private _printHeight As Integer
-    Private _printStartRow As Integer
-    Private _printEndRow As Integer
-    Private _printStartColumn As Integer
+    Private _respLastRow As Integer
+    Private _subgroupLastRow As Integer
+    Private _pointLabelLastRow As Integer
+    Private _stageLastRow As Integer
     Private _printEndColumn As Integer
     Private _columnHeaders As String()
     Private _headerLineCount As Integer
     Private _footerText As String
     Private _baselineValue As Double
     Private _cutoffValue As Double
-    Private _legendEntryCount As Integer
-    Private _legendColumns As Integer
+    Private _keepOneLastRow As Integer
+    Private _removeOneLastRow As Integer
     Private _legendRows As Integer
     Private _fontWeight As Integer
-    Private _markerSize As Integer
-    Private _markerStyle As Integer
+    Private _keepMultLastRow As Integer
+    Private _removeMultLastRow As Integer
     Private _colorPaletteIndex As Integer
     Private _colorCount As Integer
     Private _hueStep As Integer

@@ -69,12 +69,12 @@ Partial Friend NotInheritable Class ChartParameters
 			_chartParams.RespVar = SpecParser.ParseSingleIndex(0, PanelObjects(208).V(0))
 			ReDim FactorsSecondary(1)
 			Call ProcDataHelpers.InitializeFactors(PanelObjects(208).V(0), 0, 0, NodeCount, FactorsSecondary)
-			PrintRows = 0
+			RespLastRow = 0
 			If NodeCount > 0 Then
 				_chartParams.RespVar = FactorsSecondary(1).Var.VarNo
 				_chartParams.RespVarFormat = FactorsSecondary(1).Var.Format
 				_chartParams.RespVarDataType = FactorsSecondary(1).Var.DataType
-				PrintRows = ProcDataHelpers.FindLastFilledRow(_chartParams.RespVar, RepeatCount)
+				RespLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RespVar, RepeatCount)
 				Caption = FactorsSecondary(1).VarNameLabel
 			End If
 			_chartParams.SubgroupType = 1
@@ -82,12 +82,12 @@ Partial Friend NotInheritable Class ChartParameters
 				_chartParams.SubgroupVar = SpecParser.ParseSingleIndex(0, PanelObjects(209).V(0))
 				ReDim FactorsTertiary(1)
 				Call ProcDataHelpers.InitializeFactors(PanelObjects(209).V(0), 0, 0, LeafCount, FactorsTertiary)
-				PrintColumns = 0
+				SubgroupLastRow = 0
 				If LeafCount > 0 Then
 					_chartParams.SubgroupVar = FactorsTertiary(1).Var.VarNo
 					_chartParams.SubgroupVarFormat = FactorsTertiary(1).Var.Format
 					_chartParams.SubgroupVarDataType = FactorsTertiary(1).Var.DataType
-					PrintColumns = ProcDataHelpers.FindLastFilledRow(_chartParams.SubgroupVar, RepeatCount)
+					SubgroupLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.SubgroupVar, RepeatCount)
 				End If
 			Else
 				_chartParams.SubgroupSize = 1
@@ -101,12 +101,12 @@ Partial Friend NotInheritable Class ChartParameters
 				_chartParams.KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, PanelObjects(217).V(0))
 				ReDim FactorsGroup(1)
 				Call ProcDataHelpers.InitializeFactors(PanelObjects(217).V(0), 0, 0, SiblingIndex, FactorsGroup)
-				FirstIndex = 0
+				KeepOneLastRow = 0
 				If SiblingIndex > 0 Then
 					_chartParams.KeepRowsCalcOneVar = FactorsGroup(1).Var.VarNo
 					_chartParams.KeepRowsCalcOneVarFormat = FactorsGroup(1).Var.Format
 					_chartParams.KeepRowsCalcOneVarDataType = FactorsGroup(1).Var.DataType
-					FirstIndex = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, RepeatCount)
+					KeepOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, RepeatCount)
 				End If
 				_chartParams.KeepRowsCalcOneVal = PanelObjects(218).V(0)
 			End If
@@ -115,12 +115,12 @@ Partial Friend NotInheritable Class ChartParameters
 				_chartParams.RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, PanelObjects(219).V(0))
 				ReDim FactorsBlock(1)
 				Call ProcDataHelpers.InitializeFactors(PanelObjects(219).V(0), 0, 0, RootIndex, FactorsBlock)
-				LastIndex = 0
+				RemoveOneLastRow = 0
 				If RootIndex > 0 Then
 					_chartParams.RemoveRowsCalcOneVar = FactorsBlock(1).Var.VarNo
 					_chartParams.RemoveRowsCalcOneVarFormat = FactorsBlock(1).Var.Format
 					_chartParams.RemoveRowsCalcOneVarDataType = FactorsBlock(1).Var.DataType
-					LastIndex = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, RepeatCount)
+					RemoveOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, RepeatCount)
 				End If
 				_chartParams.RemoveRowsCalcOneVal = PanelObjects(220).V(0)
 			End If
@@ -166,12 +166,12 @@ Partial Friend NotInheritable Class ChartParameters
 				_chartParams.StageVar = SpecParser.ParseSingleIndex(0, PanelObjects(227).V(0))
 				ReDim FactorsColumn(1)
 				Call ProcDataHelpers.InitializeFactors(PanelObjects(227).V(0), 0, 0, ChildIndex, FactorsColumn)
-				HeaderLines = 0
+				StageLastRow = 0
 				If ChildIndex > 0 Then
 					_chartParams.StageVar = FactorsColumn(1).Var.VarNo
 					_chartParams.StageVarFormat = FactorsColumn(1).Var.Format
 					_chartParams.StageVarDataType = FactorsColumn(1).Var.DataType
-					HeaderLines = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, RepeatCount)
+					StageLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, RepeatCount)
 				End If
 				' Stages replace the panel's row Method with 7 (stage variable) or 6, so the
 				' Method cases in the unstaged branch never apply to staged charts.
@@ -187,12 +187,12 @@ Partial Friend NotInheritable Class ChartParameters
 				_chartParams.KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, PanelObjects(242).V(0))
 				ReDim FactorsLevel(1)
 				Call ProcDataHelpers.InitializeFactors(PanelObjects(242).V(0), 0, 0, StepCount, FactorsLevel)
-				StartColumn = 0
+				KeepMultLastRow = 0
 				If StepCount > 0 Then
 					_chartParams.KeepRowsCalcMultVar = FactorsLevel(1).Var.VarNo
 					_chartParams.KeepRowsCalcMultVarFormat = FactorsLevel(1).Var.Format
 					_chartParams.KeepRowsCalcMultVarDataType = FactorsLevel(1).Var.DataType
-					StartColumn = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, RepeatCount)
+					KeepMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, RepeatCount)
 				End If
 				_chartParams.KeepRowsCalcMultVal = PanelObjects(243).V(0)
 				OutputPath = StringTable.ReadString(946769) + FactorsLevel(1).VarNameLabel + StringTable.ReadString(946784) + ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcMultVal, FactorsLevel(1))
@@ -202,12 +202,12 @@ Partial Friend NotInheritable Class ChartParameters
 				_chartParams.RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, PanelObjects(244).V(0))
 				ReDim FactorsSet(1)
 				Call ProcDataHelpers.InitializeFactors(PanelObjects(244).V(0), 0, 0, PassCount, FactorsSet)
-				EndColumn = 0
+				RemoveMultLastRow = 0
 				If PassCount > 0 Then
 					_chartParams.RemoveRowsCalcMultVar = FactorsSet(1).Var.VarNo
 					_chartParams.RemoveRowsCalcMultVarFormat = FactorsSet(1).Var.Format
 					_chartParams.RemoveRowsCalcMultVarDataType = FactorsSet(1).Var.DataType
-					EndColumn = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, RepeatCount)
+					RemoveMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, RepeatCount)
 				End If
 				_chartParams.RemoveRowsCalcMultVal = PanelObjects(245).V(0)
 				OutputPath = StringTable.ReadString(946769) + FactorsSet(1).VarNameLabel + StringTable.ReadString(946801) + ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcMultVal, FactorsSet(1))
@@ -332,12 +332,12 @@ Partial Friend NotInheritable Class ChartParameters
 		_chartParams.PointLabelVar = SpecParser.ParseSingleIndex(0, PanelObjects(228).V(0))
 		ReDim FactorsRow(1)
 		Call ProcDataHelpers.InitializeFactors(PanelObjects(228).V(0), 0, 0, BranchCount, FactorsRow)
-		PrintOffset = 0
+		PointLabelLastRow = 0
 		If BranchCount > 0 Then
 			_chartParams.PointLabelVar = FactorsRow(1).Var.VarNo
 			_chartParams.PointLabelVarFormat = FactorsRow(1).Var.Format
 			_chartParams.PointLabelVarDataType = FactorsRow(1).Var.DataType
-			PrintOffset = ProcDataHelpers.FindLastFilledRow(_chartParams.PointLabelVar, RepeatCount)
+			PointLabelLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.PointLabelVar, RepeatCount)
 		End If
 		If _chartParams.InputType = 1 Then
 			' If no data variable is selected, ReportTitle carries the message and control goes to
@@ -479,12 +479,12 @@ Partial Friend NotInheritable Class ChartParameters
 				_chartParams.KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, PanelObjects(221).V(0))
 				ReDim FactorsGroup(1)
 				Call ProcDataHelpers.InitializeFactors(PanelObjects(221).V(0), 0, 0, SiblingIndex, FactorsGroup)
-				FirstIndex = 0
+				KeepOneLastRow = 0
 				If SiblingIndex > 0 Then
 					_chartParams.KeepRowsCalcOneVar = FactorsGroup(1).Var.VarNo
 					_chartParams.KeepRowsCalcOneVarFormat = FactorsGroup(1).Var.Format
 					_chartParams.KeepRowsCalcOneVarDataType = FactorsGroup(1).Var.DataType
-					FirstIndex = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, RepeatCount)
+					KeepOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, RepeatCount)
 				End If
 				_chartParams.KeepRowsCalcOneVal = PanelObjects(222).V(0)
 			End If
@@ -493,12 +493,12 @@ Partial Friend NotInheritable Class ChartParameters
 				_chartParams.RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, PanelObjects(223).V(0))
 				ReDim FactorsBlock(1)
 				Call ProcDataHelpers.InitializeFactors(PanelObjects(223).V(0), 0, 0, RootIndex, FactorsBlock)
-				LastIndex = 0
+				RemoveOneLastRow = 0
 				If RootIndex > 0 Then
 					_chartParams.RemoveRowsCalcOneVar = FactorsBlock(1).Var.VarNo
 					_chartParams.RemoveRowsCalcOneVarFormat = FactorsBlock(1).Var.Format
 					_chartParams.RemoveRowsCalcOneVarDataType = FactorsBlock(1).Var.DataType
-					LastIndex = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, RepeatCount)
+					RemoveOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, RepeatCount)
 				End If
 				_chartParams.RemoveRowsCalcOneVal = PanelObjects(224).V(0)
 			End If
@@ -538,12 +538,12 @@ Partial Friend NotInheritable Class ChartParameters
 				_chartParams.StageVar = SpecParser.ParseSingleIndex(0, PanelObjects(227).V(0))
 				ReDim FactorsColumn(1)
 				Call ProcDataHelpers.InitializeFactors(PanelObjects(227).V(0), 0, 0, ChildIndex, FactorsColumn)
-				HeaderLines = 0
+				StageLastRow = 0
 				If ChildIndex > 0 Then
 					_chartParams.StageVar = FactorsColumn(1).Var.VarNo
 					_chartParams.StageVarFormat = FactorsColumn(1).Var.Format
 					_chartParams.StageVarDataType = FactorsColumn(1).Var.DataType
-					HeaderLines = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, RepeatCount)
+					StageLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, RepeatCount)
 				End If
 				_chartParams.CalcRows.Method = 7
 			Else
@@ -555,12 +555,12 @@ Partial Friend NotInheritable Class ChartParameters
 				_chartParams.KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, PanelObjects(247).V(0))
 				ReDim FactorsLevel(1)
 				Call ProcDataHelpers.InitializeFactors(PanelObjects(247).V(0), 0, 0, StepCount, FactorsLevel)
-				StartColumn = 0
+				KeepMultLastRow = 0
 				If StepCount > 0 Then
 					_chartParams.KeepRowsCalcMultVar = FactorsLevel(1).Var.VarNo
 					_chartParams.KeepRowsCalcMultVarFormat = FactorsLevel(1).Var.Format
 					_chartParams.KeepRowsCalcMultVarDataType = FactorsLevel(1).Var.DataType
-					StartColumn = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, RepeatCount)
+					KeepMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, RepeatCount)
 				End If
 				_chartParams.KeepRowsCalcMultVal = PanelObjects(248).V(0)
 				OutputPath = StringTable.ReadString(946769) + FactorsLevel(1).VarNameLabel + StringTable.ReadString(946784) + ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcMultVal, FactorsLevel(1))
@@ -570,12 +570,12 @@ Partial Friend NotInheritable Class ChartParameters
 				_chartParams.RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, PanelObjects(249).V(0))
 				ReDim FactorsSet(1)
 				Call ProcDataHelpers.InitializeFactors(PanelObjects(249).V(0), 0, 0, PassCount, FactorsSet)
-				EndColumn = 0
+				RemoveMultLastRow = 0
 				If PassCount > 0 Then
 					_chartParams.RemoveRowsCalcMultVar = FactorsSet(1).Var.VarNo
 					_chartParams.RemoveRowsCalcMultVarFormat = FactorsSet(1).Var.Format
 					_chartParams.RemoveRowsCalcMultVarDataType = FactorsSet(1).Var.DataType
-					EndColumn = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, RepeatCount)
+					RemoveMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, RepeatCount)
 				End If
 				_chartParams.RemoveRowsCalcMultVal = PanelObjects(250).V(0)
 				OutputPath = StringTable.ReadString(946769) + FactorsSet(1).VarNameLabel + StringTable.ReadString(946801) + ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcMultVal, FactorsSet(1))

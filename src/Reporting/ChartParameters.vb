@@ -142,22 +142,22 @@ Namespace Reporting
         Private DecimalPlaces As Integer
         Private MatrixPrintMode As MatrixPrintHelpers.MatPrintType
         Private PrintWidth As Integer
-        Private PrintRows As Integer
-        Private PrintColumns As Integer
-        Private PrintOffset As Integer
-        Private HeaderLines As Integer
+        Private RespLastRow As Integer
+        Private SubgroupLastRow As Integer
+        Private PointLabelLastRow As Integer
+        Private StageLastRow As Integer
         Private FooterLines As Integer
         Private RowLabels() As String
         Private LabelLength As Integer
         Private DisplayName As String
         Private MinRange As Double
         Private MaxRange As Double
-        Private FirstIndex As Integer
-        Private LastIndex As Integer
+        Private KeepOneLastRow As Integer
+        Private RemoveOneLastRow As Integer
         Private StartRow As Integer
         Private EndRow As Integer
-        Private StartColumn As Integer
-        Private EndColumn As Integer
+        Private KeepMultLastRow As Integer
+        Private RemoveMultLastRow As Integer
         Private SelectedIndex As Integer
         Private HoverIndex As Integer
         Private FocusIndex As Integer

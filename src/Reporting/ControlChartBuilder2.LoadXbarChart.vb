@@ -90,15 +90,15 @@ Partial Friend NotInheritable Class ControlChartBuilder2
             End With
             ReDim _secondaryFactors(1)
             Call ProcDataHelpers.InitializeFactors(_panelObjects(208).V(0), 0, 0, _bayCount, _secondaryFactors)
-            _printHeight = 0  'index for rows with data
+            _respLastRow = 0  'index for rows with data
             ' When the variable does not resolve, RespVar keeps the index parsed at 74 and
-            ' _printHeight stays 0.
+            ' _respLastRow stays 0.
             If _bayCount > 0 Then  'var is ok
                 'update info for summay tabel and the spread (including analysis vars)
                 _parameters.RespVar = _secondaryFactors(1).Var.VarNo
                 _parameters.RespVarFormat = _secondaryFactors(1).Var.Format
                 _parameters.RespVarDataType = _secondaryFactors(1).Var.DataType
-                _printHeight = ProcDataHelpers.FindLastFilledRow(_parameters.RespVar, _slabCount)
+                _respLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RespVar, _slabCount)
                 _notesText = _secondaryFactors(1).VarNameLabel
             End If
 
@@ -112,13 +112,13 @@ Partial Friend NotInheritable Class ControlChartBuilder2
                 End With
                 ReDim _tertiaryFactors(1)
                 Call ProcDataHelpers.InitializeFactors(_panelObjects(209).V(0), 0, 0, _storyCount, _tertiaryFactors)
-                _printMargin = 0  'index for rows with data
+                _subgroupLastRow = 0  'index for rows with data
                 If (_storyCount > 0) Then  'var is ok
                     'update info for summay tabel and the spread (including analysis vars)
                     _parameters.SubgroupVar = _tertiaryFactors(1).Var.VarNo
                     _parameters.SubgroupVarFormat = _tertiaryFactors(1).Var.Format
                     _parameters.SubgroupVarDataType = _tertiaryFactors(1).Var.DataType
-                    _printMargin = ProcDataHelpers.FindLastFilledRow(_parameters.SubgroupVar, _slabCount)
+                    _subgroupLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.SubgroupVar, _slabCount)
                 End If
             Else
                 'fixed subgroup size
@@ -138,13 +138,13 @@ Partial Friend NotInheritable Class ControlChartBuilder2
                 End With
                 ReDim _materialFactors(1)
                 Call ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _gridLineCount, _materialFactors)
-                _fontIndex = 0  'index for rows with data
+                _keepOneLastRow = 0  'index for rows with data
                 If _gridLineCount > 0 Then  'var is ok
                     'update info for summay tabel and the spread (including analysis vars)
                     _parameters.KeepRowsCalcOneVar = _materialFactors(1).Var.VarNo
                     _parameters.KeepRowsCalcOneVarFormat = _materialFactors(1).Var.Format
                     _parameters.KeepRowsCalcOneVarDataType = _materialFactors(1).Var.DataType
-                    _fontIndex = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcOneVar, _slabCount)
+                    _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcOneVar, _slabCount)
                 End If
                 _parameters.KeepRowsCalcOneVal = _panelObjects(218).V(0)  'check for only one val
             End If
@@ -158,13 +158,13 @@ Partial Friend NotInheritable Class ControlChartBuilder2
                 End With
                 ReDim _geometryFactors(1)
                 Call ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _zoneCount, _geometryFactors)
-                _colorIndex = 0  'index for rows with data
+                _removeOneLastRow = 0  'index for rows with data
                 If _zoneCount > 0 Then  'var is ok
                     'update info for summay tabel and the spread (including analysis vars)
                     _parameters.RemoveRowsCalcOneVar = _geometryFactors(1).Var.VarNo
                     _parameters.RemoveRowsCalcOneVarFormat = _geometryFactors(1).Var.Format
                     _parameters.RemoveRowsCalcOneVarDataType = _geometryFactors(1).Var.DataType
-                    _colorIndex = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcOneVar, _slabCount)
+                    _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcOneVar, _slabCount)
                 End If
                 _parameters.RemoveRowsCalcOneVal = _panelObjects(220).V(0)  'check for only one val
             End If
@@ -219,13 +219,13 @@ Partial Friend NotInheritable Class ControlChartBuilder2
                 End With
                 ReDim _resistanceFactors(1)
                 Call ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _spanCount, _resistanceFactors)
-                _printColumns = 0  'index for rows with data
+                _stageLastRow = 0  'index for rows with data
                 If (_spanCount > 0) Then  'var is ok
                     'update info for summay tabel and the spread (including analysis vars)
                     _parameters.StageVar = _resistanceFactors(1).Var.VarNo
                     _parameters.StageVarFormat = _resistanceFactors(1).Var.Format
                     _parameters.StageVarDataType = _resistanceFactors(1).Var.DataType
-                    _printColumns = ProcDataHelpers.FindLastFilledRow(_parameters.StageVar, _slabCount)
+                    _stageLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.StageVar, _slabCount)
                 End If
                 _parameters.CalcRows.Method = 7
             Else
@@ -241,13 +241,13 @@ Partial Friend NotInheritable Class ControlChartBuilder2
                 End With
                 ReDim _strainFactors(1)
                 Call ProcDataHelpers.InitializeFactors(_panelObjects(242).V(0), 0, 0, _phaseCount, _strainFactors)
-                _markerIndex = 0  'index for rows with data
+                _keepMultLastRow = 0  'index for rows with data
                 If _phaseCount > 0 Then  'var is ok
                     'update info for summay tabel and the spread (including analysis vars)
                     _parameters.KeepRowsCalcMultVar = _strainFactors(1).Var.VarNo
                     _parameters.KeepRowsCalcMultVarFormat = _strainFactors(1).Var.Format
                     _parameters.KeepRowsCalcMultVarDataType = _strainFactors(1).Var.DataType
-                    _markerIndex = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcMultVar, _slabCount)
+                    _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcMultVar, _slabCount)
                 End If
 
                 _parameters.KeepRowsCalcMultVal = _panelObjects(243).V(0)  'check for only range val
@@ -262,13 +262,13 @@ Partial Friend NotInheritable Class ControlChartBuilder2
                 End With
                 ReDim _codeFactors(1)
                 Call ProcDataHelpers.InitializeFactors(_panelObjects(244).V(0), 0, 0, _cycleCount, _codeFactors)
-                _gridIndex = 0  'index for rows with data
+                _removeMultLastRow = 0  'index for rows with data
                 If (_cycleCount > 0) Then  'var is ok
                     'update info for summay tabel and the spread (including analysis vars)
                     _parameters.RemoveRowsCalcMultVar = _codeFactors(1).Var.VarNo
                     _parameters.RemoveRowsCalcMultVarFormat = _codeFactors(1).Var.Format
                     _parameters.RemoveRowsCalcMultVarDataType = _codeFactors(1).Var.DataType
-                    _gridIndex = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcMultVar, _slabCount)
+                    _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcMultVar, _slabCount)
                 End If
 
                 _parameters.RemoveRowsCalcMultVal = _panelObjects(245).V(0)  'check for only range val
@@ -419,12 +419,12 @@ Partial Friend NotInheritable Class ControlChartBuilder2
         End With
         ReDim _loadFactors(1)
         Call ProcDataHelpers.InitializeFactors(_panelObjects(228).V(0), 0, 0, _floorCount, _loadFactors)
-        _printRows = 0
+        _pointLabelLastRow = 0
         If (_floorCount > 0) Then
             _parameters.PointLabelVar = _loadFactors(1).Var.VarNo
             _parameters.PointLabelVarFormat = _loadFactors(1).Var.Format
             _parameters.PointLabelVarDataType = _loadFactors(1).Var.DataType
-            _printRows = ProcDataHelpers.FindLastFilledRow(_parameters.PointLabelVar, _slabCount)
+            _pointLabelLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.PointLabelVar, _slabCount)
         End If
 
         If (_parameters.InputType = 1) Then
@@ -588,13 +588,13 @@ Partial Friend NotInheritable Class ControlChartBuilder2
                 End With
                 ReDim _materialFactors(1)
                 Call ProcDataHelpers.InitializeFactors(_panelObjects(221).V(0), 0, 0, _gridLineCount, _materialFactors)
-                _fontIndex = 0  'index for rows with data
+                _keepOneLastRow = 0  'index for rows with data
                 If _gridLineCount > 0 Then  'var is ok
                     'update info for summay tabel and the spread (including analysis vars)
                     _parameters.KeepRowsCalcOneVar = _materialFactors(1).Var.VarNo
                     _parameters.KeepRowsCalcOneVarFormat = _materialFactors(1).Var.Format
                     _parameters.KeepRowsCalcOneVarDataType = _materialFactors(1).Var.DataType
-                    _fontIndex = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcOneVar, _slabCount)
+                    _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcOneVar, _slabCount)
                 End If
                 _parameters.KeepRowsCalcOneVal = _panelObjects(222).V(0)  'check for only one val
             End If
@@ -605,13 +605,13 @@ Partial Friend NotInheritable Class ControlChartBuilder2
                 End With
                 ReDim _geometryFactors(1)
                 Call ProcDataHelpers.InitializeFactors(_panelObjects(223).V(0), 0, 0, _zoneCount, _geometryFactors)
-                _colorIndex = 0  'index for rows with data
+                _removeOneLastRow = 0  'index for rows with data
                 If (_zoneCount > 0) Then  'var is ok
                     'update info for summay tabel and the spread (including analysis vars)
                     _parameters.RemoveRowsCalcOneVar = _geometryFactors(1).Var.VarNo
                     _parameters.RemoveRowsCalcOneVarFormat = _geometryFactors(1).Var.Format
                     _parameters.RemoveRowsCalcOneVarDataType = _geometryFactors(1).Var.DataType
-                    _colorIndex = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcOneVar, _slabCount)
+                    _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcOneVar, _slabCount)
                 End If
                 _parameters.RemoveRowsCalcOneVal = _panelObjects(224).V(0)  'check for only one val
             End If
@@ -658,13 +658,13 @@ Partial Friend NotInheritable Class ControlChartBuilder2
                 End With
                 ReDim _resistanceFactors(1)
                 Call ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _spanCount, _resistanceFactors)
-                _printColumns = 0  'index for rows with data
+                _stageLastRow = 0  'index for rows with data
                 If (_spanCount > 0) Then  'var is ok
                     'update info for summay tabel and the spread (including analysis vars)
                     _parameters.StageVar = _resistanceFactors(1).Var.VarNo
                     _parameters.StageVarFormat = _resistanceFactors(1).Var.Format
                     _parameters.StageVarDataType = _resistanceFactors(1).Var.DataType
-                    _printColumns = ProcDataHelpers.FindLastFilledRow(_parameters.StageVar, _slabCount)
+                    _stageLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.StageVar, _slabCount)
                 End If
                 _parameters.CalcRows.Method = 7
             Else
@@ -679,13 +679,13 @@ Partial Friend NotInheritable Class ControlChartBuilder2
                 End With
                 ReDim _strainFactors(1)
                 Call ProcDataHelpers.InitializeFactors(_panelObjects(247).V(0), 0, 0, _phaseCount, _strainFactors)
-                _markerIndex = 0  'index for rows with data
+                _keepMultLastRow = 0  'index for rows with data
                 If (_phaseCount > 0) Then  'var is ok
                     'update info for summay tabel and the spread (including analysis vars)
                     _parameters.KeepRowsCalcMultVar = _strainFactors(1).Var.VarNo
                     _parameters.KeepRowsCalcMultVarFormat = _strainFactors(1).Var.Format
                     _parameters.KeepRowsCalcMultVarDataType = _strainFactors(1).Var.DataType
-                    _markerIndex = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcMultVar, _slabCount)
+                    _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcMultVar, _slabCount)
                 End If
                 _parameters.KeepRowsCalcMultVal = _panelObjects(248).V(0)  'check for only range val
 
@@ -699,13 +699,13 @@ Partial Friend NotInheritable Class ControlChartBuilder2
                 End With
                 ReDim _codeFactors(1)
                 Call ProcDataHelpers.InitializeFactors(_panelObjects(249).V(0), 0, 0, _cycleCount, _codeFactors)
-                _gridIndex = 0  'index for rows with data
+                _removeMultLastRow = 0  'index for rows with data
                 If (_cycleCount > 0) Then  'var is ok
                     'update info for summay tabel and the spread (including analysis vars)
                     _parameters.RemoveRowsCalcMultVar = _codeFactors(1).Var.VarNo
                     _parameters.RemoveRowsCalcMultVarFormat = _codeFactors(1).Var.Format
                     _parameters.RemoveRowsCalcMultVarDataType = _codeFactors(1).Var.DataType
-                    _gridIndex = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcMultVar, _slabCount)
+                    _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcMultVar, _slabCount)
                 End If
 
                 _parameters.RemoveRowsCalcMultVal = _panelObjects(250).V(0)  'check for only range val

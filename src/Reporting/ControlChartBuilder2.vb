@@ -129,22 +129,22 @@ Namespace Reporting
 		Dim _liveLoadCount As Integer
 		Dim _printType As MatrixPrintHelpers.MatPrintType
 		Dim _printWidth As Integer
-		Dim _printHeight As Integer
-		Dim _printMargin As Integer
-		Dim _printRows As Integer
-		Dim _printColumns As Integer
+		Dim _respLastRow As Integer
+		Dim _subgroupLastRow As Integer
+		Dim _pointLabelLastRow As Integer
+		Dim _stageLastRow As Integer
 		Dim _printPages As Integer
 		Dim _printLabels() As String
 		Dim _printOrder As Integer
 		Dim _limitLabel As String
 		Dim _lowerLimit2 As Double
 		Dim _scaleFactor As Double
-		Dim _fontIndex As Integer
-		Dim _colorIndex As Integer
+		Dim _keepOneLastRow As Integer
+		Dim _removeOneLastRow As Integer
 		Dim _patternIndex As Integer
 		Dim _lineStyleIndex As Integer
-		Dim _markerIndex As Integer
-		Dim _gridIndex As Integer
+		Dim _keepMultLastRow As Integer
+		Dim _removeMultLastRow As Integer
 		Dim _tickIndex As Integer
 		Dim _labelIndex2 As Integer
 		Dim _legendIndex As Integer

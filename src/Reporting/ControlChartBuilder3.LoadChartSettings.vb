@@ -115,12 +115,12 @@ Namespace Reporting
 
                 ' Each counter is reset to 0 first, so a variable that is not found leaves it at
                 ' 0.
-                _printPrecision = 0
+                _respLastRow = 0
                 If _upperIndex > 0 Then
                     _chartParams.RespVar = _secondaryFactors(1).Var.VarNo
                     _chartParams.RespVarFormat = _secondaryFactors(1).Var.Format
                     _chartParams.RespVarDataType = _secondaryFactors(1).Var.DataType
-                    _printPrecision = ProcDataHelpers.FindLastFilledRow(_chartParams.RespVar, _lastColumn)
+                    _respLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RespVar, _lastColumn)
                     _formulaText = _secondaryFactors(1).VarNameLabel
                 End If
 
@@ -132,12 +132,12 @@ Namespace Reporting
                     End With
                     ReDim _rowFactors(1)
                     Call ProcDataHelpers.InitializeFactors(_panelObjects(209).V(0), 0, 0, _trendIndex, _rowFactors)
-                    _printStartRow = 0
+                    _subgroupLastRow = 0
                     If _trendIndex > 0 Then
                         _chartParams.SubgroupVar = _rowFactors(1).Var.VarNo
                         _chartParams.SubgroupVarFormat = _rowFactors(1).Var.Format
                         _chartParams.SubgroupVarDataType = _rowFactors(1).Var.DataType
-                        _printStartRow = ProcDataHelpers.FindLastFilledRow(_chartParams.SubgroupVar, _lastColumn)
+                        _subgroupLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.SubgroupVar, _lastColumn)
                     End If
                 Else
                     _chartParams.SubgroupSize = _panelObjects(211).V(0)
@@ -157,12 +157,12 @@ Namespace Reporting
                     End With
                     ReDim _randomFactors(1)
                     Call ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _autocorrelationLag, _randomFactors)
-                    _modeIndex = 0
+                    _keepOneLastRow = 0
                     If _autocorrelationLag > 0 Then
                         _chartParams.KeepRowsCalcOneVar = _randomFactors(1).Var.VarNo
                         _chartParams.KeepRowsCalcOneVarFormat = _randomFactors(1).Var.Format
                         _chartParams.KeepRowsCalcOneVarDataType = _randomFactors(1).Var.DataType
-                        _modeIndex = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, _lastColumn)
+                        _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, _lastColumn)
                     End If
 
                     _chartParams.KeepRowsCalcOneVal = _panelObjects(218).V(0)
@@ -174,12 +174,12 @@ Namespace Reporting
                     End With
                     ReDim _blockFactors(1)
                     Call ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _partitionCount, _blockFactors)
-                    _quartileIndex = 0
+                    _removeOneLastRow = 0
                     If _partitionCount > 0 Then
                         _chartParams.RemoveRowsCalcOneVar = _blockFactors(1).Var.VarNo
                         _chartParams.RemoveRowsCalcOneVarFormat = _blockFactors(1).Var.Format
                         _chartParams.RemoveRowsCalcOneVarDataType = _blockFactors(1).Var.DataType
-                        _quartileIndex = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, _lastColumn)
+                        _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, _lastColumn)
                     End If
 
                     _chartParams.RemoveRowsCalcOneVal = _panelObjects(220).V(0)
@@ -232,12 +232,12 @@ Namespace Reporting
                     End With
                     ReDim _crossedFactors(1)
                     Call ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _periodLength, _crossedFactors)
-                    _pageHeight = 0
+                    _stageLastRow = 0
                     If _periodLength > 0 Then
                         _chartParams.StageVar = _crossedFactors(1).Var.VarNo
                         _chartParams.StageVarFormat = _crossedFactors(1).Var.Format
                         _chartParams.StageVarDataType = _crossedFactors(1).Var.DataType
-                        _pageHeight = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, _lastColumn)
+                        _stageLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, _lastColumn)
                     End If
                     _chartParams.CalcRows.Method = 7
 
@@ -256,12 +256,12 @@ Namespace Reporting
                     End With
                     ReDim _interactionFactors(1)
                     Call ProcDataHelpers.InitializeFactors(_panelObjects(242).V(0), 0, 0, _blockCount, _interactionFactors)
-                    _binIndex = 0
+                    _keepMultLastRow = 0
                     If _blockCount > 0 Then
                         _chartParams.KeepRowsCalcMultVar = _interactionFactors(1).Var.VarNo
                         _chartParams.KeepRowsCalcMultVarFormat = _interactionFactors(1).Var.Format
                         _chartParams.KeepRowsCalcMultVarDataType = _interactionFactors(1).Var.DataType
-                        _binIndex = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, _lastColumn)
+                        _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, _lastColumn)
                     End If
 
                     _chartParams.KeepRowsCalcMultVal = _panelObjects(243).V(0)
@@ -274,12 +274,12 @@ Namespace Reporting
                     End With
                     ReDim _responseFactors(1)
                     Call ProcDataHelpers.InitializeFactors(_panelObjects(244).V(0), 0, 0, _replicateCount, _responseFactors)
-                    _histogramBins = 0
+                    _removeMultLastRow = 0
                     If _replicateCount > 0 Then
                         _chartParams.RemoveRowsCalcMultVar = _responseFactors(1).Var.VarNo
                         _chartParams.RemoveRowsCalcMultVarFormat = _responseFactors(1).Var.Format
                         _chartParams.RemoveRowsCalcMultVarDataType = _responseFactors(1).Var.DataType
-                        _histogramBins = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, _lastColumn)
+                        _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, _lastColumn)
                     End If
 
                     _chartParams.RemoveRowsCalcMultVal = _panelObjects(245).V(0)
@@ -440,12 +440,12 @@ Namespace Reporting
             ReDim _columnFactors(1)
             Call ProcDataHelpers.InitializeFactors(_panelObjects(228).V(0), 0, 0, _seasonIndex, _columnFactors)
 
-            _printEndRow = 0
+            _pointLabelLastRow = 0
             If _seasonIndex > 0 Then
                 _chartParams.PointLabelVar = _columnFactors(1).Var.VarNo
                 _chartParams.PointLabelVarFormat = _columnFactors(1).Var.Format
                 _chartParams.PointLabelVarDataType = _columnFactors(1).Var.DataType
-                _printEndRow = ProcDataHelpers.FindLastFilledRow(_chartParams.PointLabelVar, _lastColumn)
+                _pointLabelLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.PointLabelVar, _lastColumn)
             End If
 
             With _chartParams
@@ -453,12 +453,12 @@ Namespace Reporting
             End With
             ReDim _nestedFactors(1)
             Call ProcDataHelpers.InitializeFactors(_panelObjects(252).V(0), 0, 0, _cycleCount, _nestedFactors)
-            _pageWidth = 0
+            _pointLabelUpperLastRow = 0
             If _cycleCount > 0 Then
                 _chartParams.PointLabelUpperVar = _nestedFactors(1).Var.VarNo
                 _chartParams.PointLabelUpperVarFormat = _nestedFactors(1).Var.Format
                 _chartParams.PointLabelUpperVarDataType = _nestedFactors(1).Var.DataType
-                _pageWidth = ProcDataHelpers.FindLastFilledRow(_chartParams.PointLabelUpperVar, _lastColumn)
+                _pointLabelUpperLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.PointLabelUpperVar, _lastColumn)
             End If
 
             If _chartParams.InputType = 1 Then
@@ -659,12 +659,12 @@ Namespace Reporting
                     End With
                     ReDim _randomFactors(1)
                     Call ProcDataHelpers.InitializeFactors(_panelObjects(221).V(0), 0, 0, _autocorrelationLag, _randomFactors)
-                    _modeIndex = 0
+                    _keepOneLastRow = 0
                     If _autocorrelationLag > 0 Then
                         _chartParams.KeepRowsCalcOneVar = _randomFactors(1).Var.VarNo
                         _chartParams.KeepRowsCalcOneVarFormat = _randomFactors(1).Var.Format
                         _chartParams.KeepRowsCalcOneVarDataType = _randomFactors(1).Var.DataType
-                        _modeIndex = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, _lastColumn)
+                        _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, _lastColumn)
                     End If
 
                     _chartParams.KeepRowsCalcOneVal = _panelObjects(222).V(0)
@@ -675,12 +675,12 @@ Namespace Reporting
                     End With
                     ReDim _blockFactors(1)
                     Call ProcDataHelpers.InitializeFactors(_panelObjects(223).V(0), 0, 0, _partitionCount, _blockFactors)
-                    _quartileIndex = 0
+                    _removeOneLastRow = 0
                     If _partitionCount > 0 Then
                         _chartParams.RemoveRowsCalcOneVar = _blockFactors(1).Var.VarNo
                         _chartParams.RemoveRowsCalcOneVarFormat = _blockFactors(1).Var.Format
                         _chartParams.RemoveRowsCalcOneVarDataType = _blockFactors(1).Var.DataType
-                        _quartileIndex = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, _lastColumn)
+                        _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, _lastColumn)
                     End If
 
                     _chartParams.RemoveRowsCalcOneVal = _panelObjects(224).V(0)
@@ -731,14 +731,14 @@ Namespace Reporting
                     ReDim _crossedFactors(1)
                     Call ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _periodLength, _crossedFactors)
 
-                    _pageHeight = 0
+                    _stageLastRow = 0
 
                     If _periodLength > 0 Then
                         _chartParams.StageVar = _crossedFactors(1).Var.VarNo
                         _chartParams.StageVarFormat = _crossedFactors(1).Var.Format
                         _chartParams.StageVarDataType = _crossedFactors(1).Var.DataType
 
-                        _pageHeight = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, _lastColumn)
+                        _stageLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, _lastColumn)
                     End If
                     _chartParams.CalcRows.Method = 7
 
@@ -757,12 +757,12 @@ Namespace Reporting
                     ReDim _interactionFactors(1)
                     Call ProcDataHelpers.InitializeFactors(_panelObjects(247).V(0), 0, 0, _blockCount, _interactionFactors)
 
-                    _binIndex = 0
+                    _keepMultLastRow = 0
                     If _blockCount > 0 Then
                         _chartParams.KeepRowsCalcMultVar = _interactionFactors(1).Var.VarNo
                         _chartParams.KeepRowsCalcMultVarFormat = _interactionFactors(1).Var.Format
                         _chartParams.KeepRowsCalcMultVarDataType = _interactionFactors(1).Var.DataType
-                        _binIndex = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, _lastColumn)
+                        _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, _lastColumn)
                     End If
 
                     _chartParams.KeepRowsCalcMultVal = _panelObjects(248).V(0)
@@ -774,12 +774,12 @@ Namespace Reporting
                     End With
                     ReDim _responseFactors(1)
                     Call ProcDataHelpers.InitializeFactors(_panelObjects(249).V(0), 0, 0, _replicateCount, _responseFactors)
-                    _histogramBins = 0
+                    _removeMultLastRow = 0
                     If _replicateCount > 0 Then
                         _chartParams.RemoveRowsCalcMultVar = _responseFactors(1).Var.VarNo
                         _chartParams.RemoveRowsCalcMultVarFormat = _responseFactors(1).Var.Format
                         _chartParams.RemoveRowsCalcMultVarDataType = _responseFactors(1).Var.DataType
-                        _histogramBins = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, _lastColumn)
+                        _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, _lastColumn)
                     End If
 
                     _chartParams.RemoveRowsCalcMultVal = _panelObjects(250).V(0)

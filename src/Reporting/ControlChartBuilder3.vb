@@ -149,11 +149,11 @@ Partial Friend NotInheritable Class ControlChartBuilder3
     Dim _matrixPrintMode As MatrixPrintHelpers.MatPrintType
 
     Dim _printWidth As Integer
-    Dim _printPrecision As Integer
-    Dim _printStartRow As Integer
-    Dim _printEndRow As Integer
-    Dim _pageWidth As Integer
-    Dim _pageHeight As Integer
+    Dim _respLastRow As Integer
+    Dim _subgroupLastRow As Integer
+    Dim _pointLabelLastRow As Integer
+    Dim _pointLabelUpperLastRow As Integer
+    Dim _stageLastRow As Integer
     Dim _pageMargin As Integer
 
     Dim _columnHeaders() As String
@@ -162,12 +162,12 @@ Partial Friend NotInheritable Class ControlChartBuilder3
     Dim _averageValue As Double
     Dim _medianValue As Double
 
-    Dim _modeIndex As Integer
-    Dim _quartileIndex As Integer
+    Dim _keepOneLastRow As Integer
+    Dim _removeOneLastRow As Integer
     Dim _percentileIndex As Integer
     Dim _binCount As Integer
-    Dim _binIndex As Integer
-    Dim _histogramBins As Integer
+    Dim _keepMultLastRow As Integer
+    Dim _removeMultLastRow As Integer
     Dim _frequencyCount As Integer
     Dim _cumulativeCount As Integer
     Dim _pointCount As Integer
