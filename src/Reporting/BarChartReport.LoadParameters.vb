@@ -94,16 +94,16 @@ Partial Friend NotInheritable Class BarChartReport
                 .RespVar = SpecParser.ParseSingleIndex(0, _panelObjects(208).V(0))
             End With
             ' The variable fields are copied only when InitializeFactors reports at least one
-            ' factor. Otherwise RespVar keeps the parsed index and _pageOrientation stays 0.
+            ' factor. Otherwise RespVar keeps the parsed index and _respLastRow stays 0.
             ReDim _factorsB(1)
             ProcDataHelpers.InitializeFactors(_panelObjects(208).V(0), 0, 0, _legendColumns, _factorsB)
 
-            _pageOrientation = 0
+            _respLastRow = 0
             If _legendColumns > 0 Then
                 _parameters.RespVar = _factorsB(1).Var.VarNo
                 _parameters.RespVarFormat = _factorsB(1).Var.Format
                 _parameters.RespVarDataType = _factorsB(1).Var.DataType
-                _pageOrientation = ProcDataHelpers.FindLastFilledRow(_parameters.RespVar, _topOffset)
+                _respLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RespVar, _topOffset)
                 _fileName = _factorsB(1).VarNameLabel
             End If
             If _chartVariant = 2 Then
@@ -118,12 +118,12 @@ Partial Friend NotInheritable Class BarChartReport
                 ReDim _factorsC(1)
                 ProcDataHelpers.InitializeFactors(_panelObjects(209).V(0), 0, 0, _legendRows, _factorsC)
 
-                _paperSize = 0
+                _subgroupLastRow = 0
                 If _legendRows > 0 Then
                     _parameters.SubgroupVar = _factorsC(1).Var.VarNo
                     _parameters.SubgroupVarFormat = _factorsC(1).Var.Format
                     _parameters.SubgroupVarDataType = _factorsC(1).Var.DataType
-                    _paperSize = ProcDataHelpers.FindLastFilledRow(_parameters.SubgroupVar, _topOffset)
+                    _subgroupLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.SubgroupVar, _topOffset)
                 End If
             ElseIf _chartVariant = 2 Then
                 _parameters.SubgroupSize = 1
@@ -143,12 +143,12 @@ Partial Friend NotInheritable Class BarChartReport
                 End With
                 ReDim _factorsG(1)
                 ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _labelCount, _factorsG)
-                _matrixColumnCount = 0
+                _keepOneLastRow = 0
                 If _labelCount > 0 Then
                     _parameters.KeepRowsCalcOneVar = _factorsG(1).Var.VarNo
                     _parameters.KeepRowsCalcOneVarFormat = _factorsG(1).Var.Format
                     _parameters.KeepRowsCalcOneVarDataType = _factorsG(1).Var.DataType
-                    _matrixColumnCount = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcOneVar, _topOffset)
+                    _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcOneVar, _topOffset)
                 End If
                 _parameters.KeepRowsCalcOneVal = _panelObjects(218).V(0)
             End If
@@ -158,12 +158,12 @@ Partial Friend NotInheritable Class BarChartReport
                 End With
                 ReDim _factorsH(1)
                 ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _markerStyle, _factorsH)
-                _gridColumns = 0
+                _removeOneLastRow = 0
                 If _markerStyle > 0 Then
                     _parameters.RemoveRowsCalcOneVar = _factorsH(1).Var.VarNo
                     _parameters.RemoveRowsCalcOneVarFormat = _factorsH(1).Var.Format
                     _parameters.RemoveRowsCalcOneVarDataType = _factorsH(1).Var.DataType
-                    _gridColumns = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcOneVar, _topOffset)
+                    _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcOneVar, _topOffset)
                 End If
                 _parameters.RemoveRowsCalcOneVal = _panelObjects(220).V(0)
             End If
@@ -325,12 +325,12 @@ Partial Friend NotInheritable Class BarChartReport
         ReDim _factorsD(1)
         ProcDataHelpers.InitializeFactors(_panelObjects(228).V(0), 0, 0, _axisIndex, _factorsD)
 
-        _marginTop = 0
+        _pointLabelLastRow = 0
         If _axisIndex > 0 Then
             _parameters.PointLabelVar = _factorsD(1).Var.VarNo
             _parameters.PointLabelVarFormat = _factorsD(1).Var.Format
             _parameters.PointLabelVarDataType = _factorsD(1).Var.DataType
-            _marginTop = ProcDataHelpers.FindLastFilledRow(_parameters.PointLabelVar, _topOffset)
+            _pointLabelLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.PointLabelVar, _topOffset)
         End If
 
         If _parameters.InputType = 1 Then
@@ -476,12 +476,12 @@ Partial Friend NotInheritable Class BarChartReport
                 End With
                 ReDim _factorsG(1)
                 ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _labelCount, _factorsG)
-                _matrixColumnCount = 0
+                _keepOneLastRow = 0
                 If _labelCount > 0 Then
                     _parameters.KeepRowsCalcOneVar = _factorsG(1).Var.VarNo
                     _parameters.KeepRowsCalcOneVarFormat = _factorsG(1).Var.Format
                     _parameters.KeepRowsCalcOneVarDataType = _factorsG(1).Var.DataType
-                    _matrixColumnCount = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcOneVar, _topOffset)
+                    _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcOneVar, _topOffset)
                 End If
                 _parameters.KeepRowsCalcOneVal = _panelObjects(218).V(0)
             End If
@@ -491,12 +491,12 @@ Partial Friend NotInheritable Class BarChartReport
                 End With
                 ReDim _factorsH(1)
                 ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _markerStyle, _factorsH)
-                _gridColumns = 0
+                _removeOneLastRow = 0
                 If _markerStyle > 0 Then
                     _parameters.RemoveRowsCalcOneVar = _factorsH(1).Var.VarNo
                     _parameters.RemoveRowsCalcOneVarFormat = _factorsH(1).Var.Format
                     _parameters.RemoveRowsCalcOneVarDataType = _factorsH(1).Var.DataType
-                    _gridColumns = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcOneVar, _topOffset)
+                    _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcOneVar, _topOffset)
                 End If
                 _parameters.RemoveRowsCalcOneVal = _panelObjects(220).V(0)
             End If

@@ -138,9 +138,9 @@ Partial Friend NotInheritable Class BarChartReport
 	Dim _precision As Integer
 	Dim _matrixPrintMode As MatrixPrintHelpers.MatPrintType
 	Dim _printCopies As Integer
-	Dim _pageOrientation As Integer
-	Dim _paperSize As Integer
-	Dim _marginTop As Integer
+	Dim _respLastRow As Integer
+	Dim _subgroupLastRow As Integer
+	Dim _pointLabelLastRow As Integer
 	Dim _marginBottom As Integer
 	Dim _marginRight As Integer
 	Dim _matrixRowLabels As String()
@@ -148,8 +148,8 @@ Partial Friend NotInheritable Class BarChartReport
 	Dim _chartTitle As String
 	Dim _lowerLimit2 As Double
 	Dim _matrixOffset As Double
-	Dim _matrixColumnCount As Integer
-	Dim _gridColumns As Integer
+	Dim _keepOneLastRow As Integer
+	Dim _removeOneLastRow As Integer
 	Dim _gridRows As Integer
 	Dim _cellWidth As Integer
 	Dim _cellHeight As Integer

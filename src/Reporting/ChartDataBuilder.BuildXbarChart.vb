@@ -59,16 +59,16 @@ Namespace Reporting
 
           ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _pageNumber, _factorsC)
 
-          _rowStart = 0
+          _keepOneLastRow = 0
 
           ' Format and data type are taken only when a variable was found; otherwise the index
-          ' parsed above stays and _rowStart stays 0.
+          ' parsed above stays and _keepOneLastRow stays 0.
           If _pageNumber > 0 Then
             _xbarParameters.KeepRowsCalcOneVar = _factorsC(1).Var.VarNo
             _xbarParameters.KeepRowsCalcOneVarFormat = _factorsC(1).Var.Format
             _xbarParameters.KeepRowsCalcOneVarDataType = _factorsC(1).Var.DataType
 
-            _rowStart = ProcDataHelpers.FindLastFilledRow(_xbarParameters.KeepRowsCalcOneVar, _visibleCount)
+            _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParameters.KeepRowsCalcOneVar, _visibleCount)
           End If
           _xbarParameters.KeepRowsCalcOneVal = CStr(_panelObjects(218).V(0))
         End If
@@ -79,14 +79,14 @@ Namespace Reporting
           'First find the number of vars in the object.
           ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _pageCountTotal, _factorsD)
 
-          _rowEnd = 0
+          _removeOneLastRow = 0
 
           If _pageCountTotal > 0 Then
             _xbarParameters.RemoveRowsCalcOneVar = _factorsD(1).Var.VarNo
             _xbarParameters.RemoveRowsCalcOneVarFormat = _factorsD(1).Var.Format
             _xbarParameters.RemoveRowsCalcOneVarDataType = _factorsD(1).Var.DataType
 
-            _rowEnd = ProcDataHelpers.FindLastFilledRow(_xbarParameters.RemoveRowsCalcOneVar, _visibleCount)
+            _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParameters.RemoveRowsCalcOneVar, _visibleCount)
           End If
           _xbarParameters.RemoveRowsCalcOneVal = CStr(_panelObjects(220).V(0))
         End If
@@ -120,14 +120,14 @@ Namespace Reporting
 
           ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _tableRows, _factorsK)
 
-          _displayMode = 0
+          _stageLastRow = 0
 
           If _tableRows > 0 Then
             _xbarParameters.StageVar = _factorsK(1).Var.VarNo
             _xbarParameters.StageVarFormat = _factorsK(1).Var.Format
             _xbarParameters.StageVarDataType = _factorsK(1).Var.DataType
 
-            _displayMode = ProcDataHelpers.FindLastFilledRow(_xbarParameters.StageVar, _visibleCount)
+            _stageLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParameters.StageVar, _visibleCount)
           End If
           ' The stage path replaces the panel's row method with 7 for auto stages or 6 for
           ' specified stages, so the Select above never sees these values.
@@ -146,14 +146,14 @@ Namespace Reporting
 
           ProcDataHelpers.InitializeFactors(_panelObjects(242).V(0), 0, 0, _filterMode, _factorsG)
 
-          _tickCount = 0
+          _keepMultLastRow = 0
 
           If _filterMode > 0 Then
             _xbarParameters.KeepRowsCalcMultVar = _factorsG(1).Var.VarNo
             _xbarParameters.KeepRowsCalcMultVarFormat = _factorsG(1).Var.Format
             _xbarParameters.KeepRowsCalcMultVarDataType = _factorsG(1).Var.DataType
 
-            _tickCount = ProcDataHelpers.FindLastFilledRow(_xbarParameters.KeepRowsCalcMultVar, _visibleCount)
+            _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParameters.KeepRowsCalcMultVar, _visibleCount)
           End If
 
           _xbarParameters.KeepRowsCalcMultVal = CStr(_panelObjects(243).V(0))
@@ -169,14 +169,14 @@ Namespace Reporting
 
           ProcDataHelpers.InitializeFactors(_panelObjects(244).V(0), 0, 0, _filterCount, _factorsH)
 
-          _gridCount = 0
+          _removeMultLastRow = 0
 
           If _filterCount > 0 Then
             _xbarParameters.RemoveRowsCalcMultVar = _factorsH(1).Var.VarNo
             _xbarParameters.RemoveRowsCalcMultVarFormat = _factorsH(1).Var.Format
             _xbarParameters.RemoveRowsCalcMultVarDataType = _factorsH(1).Var.DataType
 
-            _gridCount = ProcDataHelpers.FindLastFilledRow(_xbarParameters.RemoveRowsCalcMultVar, _visibleCount)
+            _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParameters.RemoveRowsCalcMultVar, _visibleCount)
           End If
 
           _xbarParameters.RemoveRowsCalcMultVal = CStr(_panelObjects(245).V(0))
@@ -323,7 +323,7 @@ Namespace Reporting
         _xbarParameters.LabelVar = _factorsB(1).Var.VarNo
         _xbarParameters.LabelVarFormat = _factorsB(1).Var.Format
 
-        _highlightIndex = ProcDataHelpers.FindLastFilledRow(_xbarParameters.LabelVar, _visibleCount)
+        _labelLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParameters.LabelVar, _visibleCount)
 
         ChartHelpers.PollForCancel()
 
@@ -335,14 +335,14 @@ Namespace Reporting
 
       ProcDataHelpers.InitializeFactors(_panelObjects(228).V(0), 0, 0, _pointIndex, _factorsL)
 
-      _pointTotal = 0
+      _pointLabelLastRow = 0
 
       If _pointIndex > 0 Then
         _xbarParameters.PointLabelVar = _factorsL(1).Var.VarNo
         _xbarParameters.PointLabelVarFormat = _factorsL(1).Var.Format
         _xbarParameters.PointLabelVarDataType = _factorsL(1).Var.DataType
 
-        _pointTotal = ProcDataHelpers.FindLastFilledRow(_xbarParameters.PointLabelVar, _visibleCount)
+        _pointLabelLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParameters.PointLabelVar, _visibleCount)
 
       End If
 
@@ -499,14 +499,14 @@ Namespace Reporting
 
           ProcDataHelpers.InitializeFactors(_panelObjects(221).V(0), 0, 0, _pageNumber, _factorsC)
 
-          _rowStart = 0
+          _keepOneLastRow = 0
 
           If _pageNumber > 0 Then
             _xbarParameters.KeepRowsCalcOneVar = _factorsC(1).Var.VarNo
             _xbarParameters.KeepRowsCalcOneVarFormat = _factorsC(1).Var.Format
             _xbarParameters.KeepRowsCalcOneVarDataType = _factorsC(1).Var.DataType
 
-            _rowStart = ProcDataHelpers.FindLastFilledRow(_xbarParameters.KeepRowsCalcOneVar, _visibleCount)
+            _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParameters.KeepRowsCalcOneVar, _visibleCount)
           End If
           _xbarParameters.KeepRowsCalcOneVal = CStr(_panelObjects(222).V(0))
         End If
@@ -517,14 +517,14 @@ Namespace Reporting
           'First find the number of vars in the object.
           ProcDataHelpers.InitializeFactors(_panelObjects(223).V(0), 0, 0, _pageCountTotal, _factorsD)
 
-          _rowEnd = 0
+          _removeOneLastRow = 0
 
           If _pageCountTotal > 0 Then
             _xbarParameters.RemoveRowsCalcOneVar = _factorsD(1).Var.VarNo
             _xbarParameters.RemoveRowsCalcOneVarFormat = _factorsD(1).Var.Format
             _xbarParameters.RemoveRowsCalcOneVarDataType = _factorsD(1).Var.DataType
 
-            _rowEnd = ProcDataHelpers.FindLastFilledRow(_xbarParameters.RemoveRowsCalcOneVar, _visibleCount)
+            _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParameters.RemoveRowsCalcOneVar, _visibleCount)
           End If
           _xbarParameters.RemoveRowsCalcOneVal = CStr(_panelObjects(224).V(0))
         End If
@@ -556,14 +556,14 @@ Namespace Reporting
 
           ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _tableRows, _factorsK)
 
-          _displayMode = 0
+          _stageLastRow = 0
 
           If _tableRows > 0 Then
             _xbarParameters.StageVar = _factorsK(1).Var.VarNo
             _xbarParameters.StageVarFormat = _factorsK(1).Var.Format
             _xbarParameters.StageVarDataType = _factorsK(1).Var.DataType
 
-            _displayMode = ProcDataHelpers.FindLastFilledRow(_xbarParameters.StageVar, _visibleCount)
+            _stageLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParameters.StageVar, _visibleCount)
           End If
           _xbarParameters.CalcRows.Method = 7
         Else
@@ -579,14 +579,14 @@ Namespace Reporting
 
           ProcDataHelpers.InitializeFactors(_panelObjects(247).V(0), 0, 0, _filterMode, _factorsG)
 
-          _tickCount = 0
+          _keepMultLastRow = 0
 
           If _filterMode > 0 Then
             _xbarParameters.KeepRowsCalcMultVar = _factorsG(1).Var.VarNo
             _xbarParameters.KeepRowsCalcMultVarFormat = _factorsG(1).Var.Format
             _xbarParameters.KeepRowsCalcMultVarDataType = _factorsG(1).Var.DataType
 
-            _tickCount = ProcDataHelpers.FindLastFilledRow(_xbarParameters.KeepRowsCalcMultVar, _visibleCount)
+            _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParameters.KeepRowsCalcMultVar, _visibleCount)
           End If
 
           _xbarParameters.KeepRowsCalcMultVal = CStr(_panelObjects(248).V(0))
@@ -602,14 +602,14 @@ Namespace Reporting
 
           ProcDataHelpers.InitializeFactors(_panelObjects(249).V(0), 0, 0, _filterCount, _factorsH)
 
-          _gridCount = 0
+          _removeMultLastRow = 0
 
           If _filterCount > 0 Then
             _xbarParameters.RemoveRowsCalcMultVar = _factorsH(1).Var.VarNo
             _xbarParameters.RemoveRowsCalcMultVarFormat = _factorsH(1).Var.Format
             _xbarParameters.RemoveRowsCalcMultVarDataType = _factorsH(1).Var.DataType
 
-            _gridCount = ProcDataHelpers.FindLastFilledRow(_xbarParameters.RemoveRowsCalcMultVar, _visibleCount)
+            _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParameters.RemoveRowsCalcMultVar, _visibleCount)
           End If
 
           _xbarParameters.RemoveRowsCalcMultVal = CStr(_panelObjects(250).V(0))

@@ -75,7 +75,7 @@ Partial Friend NotInheritable Class ChartDataBuilder
     Dim _dataSourceName As String
     Dim _selectedIndex As Integer
     Dim _visibleCount As Integer
-    Dim _highlightIndex As Integer
+    Dim _labelLastRow As Integer
     Dim _exportFormat As Integer
     Dim _referenceLine As Double
     Dim _thresholdValue As Double
@@ -153,7 +153,7 @@ Partial Friend NotInheritable Class ChartDataBuilder
     Dim _minimumCount As Integer
     Dim _maximumCount As Integer
     Dim _isEnabled As Boolean
-    Dim _displayMode As Integer
+    Dim _stageLastRow As Integer
     Dim _outputPath As String
     Dim _factorsC() As Factors.FactorType
     Dim _factorsD() As Factors.FactorType
@@ -163,12 +163,12 @@ Partial Friend NotInheritable Class ChartDataBuilder
     Dim _factorsH() As Factors.FactorType
     Dim _factorsI() As Factors.FactorType
     Dim _factorsJ() As Factors.FactorType
-    Dim _rowStart As Integer
-    Dim _rowEnd As Integer
+    Dim _keepOneLastRow As Integer
+    Dim _removeOneLastRow As Integer
     Dim _columnStart As Integer
     Dim _columnEnd As Integer
-    Dim _tickCount As Integer
-    Dim _gridCount As Integer
+    Dim _keepMultLastRow As Integer
+    Dim _removeMultLastRow As Integer
     Dim _labelCount As Integer
     Dim _legendCount As Integer
     Dim _pageNumber As Integer
@@ -186,7 +186,7 @@ Partial Friend NotInheritable Class ChartDataBuilder
     Dim _upperIndex As Integer
     Dim _factorsL() As Factors.FactorType
     Dim _pointIndex As Integer
-    Dim _pointTotal As Integer
+    Dim _pointLabelLastRow As Integer
     Dim _columnHeaders() As String
     Dim _rowHeaders() As String
     Dim _decimalWidth As Integer

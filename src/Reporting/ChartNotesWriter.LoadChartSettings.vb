@@ -61,14 +61,14 @@ Partial Friend NotInheritable Class ChartNotesWriter
             _parameters.RespVar = SpecParser.ParseSingleIndex(0, PanelObjects(208).V(0))
             ReDim _secondaryFactors(1)
             ProcDataHelpers.InitializeFactors(PanelObjects(208).V(0), 0, 0, _lookaheadCount, _secondaryFactors)
-            _printWidth = 0
+            _respLastRow = 0
             ' When the response spec yields no factor, RespVar keeps the ParseSingleIndex result
-            ' and _printWidth stays 0.
+            ' and _respLastRow stays 0.
             If _lookaheadCount > 0 Then
                 _parameters.RespVar = _secondaryFactors(1).Var.VarNo
                 _parameters.RespVarFormat = _secondaryFactors(1).Var.Format
                 _parameters.RespVarDataType = _secondaryFactors(1).Var.DataType
-                _printWidth = ProcDataHelpers.FindLastFilledRow(_parameters.RespVar, _reportColumnsPerPage)
+                _respLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RespVar, _reportColumnsPerPage)
                 _auxiliaryNote = _secondaryFactors(1).VarNameLabel
             End If
 
@@ -78,12 +78,12 @@ Partial Friend NotInheritable Class ChartNotesWriter
                 _parameters.SubgroupVar = SpecParser.ParseSingleIndex(0, PanelObjects(209).V(0))
                 ReDim _tertiaryFactors(1)
                 ProcDataHelpers.InitializeFactors(PanelObjects(209).V(0), 0, 0, _windowSize, _tertiaryFactors)
-                _printHeight = 0
+                _subgroupLastRow = 0
                 If _windowSize > 0 Then
                     _parameters.SubgroupVar = _tertiaryFactors(1).Var.VarNo
                     _parameters.SubgroupVarFormat = _tertiaryFactors(1).Var.Format
                     _parameters.SubgroupVarDataType = _tertiaryFactors(1).Var.DataType
-                    _printHeight = ProcDataHelpers.FindLastFilledRow(_parameters.SubgroupVar, _reportColumnsPerPage)
+                    _subgroupLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.SubgroupVar, _reportColumnsPerPage)
                 End If
             Else
                 _parameters.SubgroupSize = CInt(PanelObjects(211).V(0)) ' subgroup size
@@ -108,12 +108,12 @@ Partial Friend NotInheritable Class ChartNotesWriter
                 _parameters.KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, PanelObjects(217).V(0))
                 ReDim _covariateFactors(1)
                 ProcDataHelpers.InitializeFactors(PanelObjects(217).V(0), 0, 0, _cursorIndex, _covariateFactors)
-                _decimalPlaces = 0
+                _keepOneLastRow = 0
                 If _cursorIndex > 0 Then
                     _parameters.KeepRowsCalcOneVar = _covariateFactors(1).Var.VarNo
                     _parameters.KeepRowsCalcOneVarFormat = _covariateFactors(1).Var.Format
                     _parameters.KeepRowsCalcOneVarDataType = _covariateFactors(1).Var.DataType
-                    _decimalPlaces = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcOneVar, _reportColumnsPerPage)
+                    _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcOneVar, _reportColumnsPerPage)
                 End If
                 _parameters.KeepRowsCalcOneVal = CStr(PanelObjects(218).V(0))
             End If
@@ -121,13 +121,13 @@ Partial Friend NotInheritable Class ChartNotesWriter
                 _parameters.RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, PanelObjects(219).V(0))
                 ReDim _responseFactors(1)
                 ProcDataHelpers.InitializeFactors(PanelObjects(219).V(0), 0, 0, _anchorIndex, _responseFactors)
-                _significantDigits = 0
+                _removeOneLastRow = 0
 
                 If _anchorIndex > 0 Then
                     _parameters.RemoveRowsCalcOneVar = _responseFactors(1).Var.VarNo
                     _parameters.RemoveRowsCalcOneVarFormat = _responseFactors(1).Var.Format
                     _parameters.RemoveRowsCalcOneVarDataType = _responseFactors(1).Var.DataType
-                    _significantDigits = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcOneVar, _reportColumnsPerPage)
+                    _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcOneVar, _reportColumnsPerPage)
                 End If
                 _parameters.RemoveRowsCalcOneVal = CStr(PanelObjects(220).V(0))
             End If
@@ -184,13 +184,13 @@ Partial Friend NotInheritable Class ChartNotesWriter
                 _parameters.StageVar = SpecParser.ParseSingleIndex(0, PanelObjects(227).V(0))
                 ReDim _blockFactors(1)
                 ProcDataHelpers.InitializeFactors(PanelObjects(227).V(0), 0, 0, _startIndex, _blockFactors)
-                _printMargin = 0
+                _stageLastRow = 0
 
                 If _startIndex > 0 Then
                     _parameters.StageVar = _blockFactors(1).Var.VarNo
                     _parameters.StageVarFormat = _blockFactors(1).Var.Format
                     _parameters.StageVarDataType = _blockFactors(1).Var.DataType
-                    _printMargin = ProcDataHelpers.FindLastFilledRow(_parameters.StageVar, _reportColumnsPerPage)
+                    _stageLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.StageVar, _reportColumnsPerPage)
                 End If
                 _parameters.CalcRows.Method = CalcMethodType.DefineStagesByVariable
             Else
@@ -202,13 +202,13 @@ Partial Friend NotInheritable Class ChartNotesWriter
                 _parameters.KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, PanelObjects(242).V(0))
                 ReDim _columnFactors(1)
                 ProcDataHelpers.InitializeFactors(PanelObjects(242).V(0), 0, 0, _hiddenCount, _columnFactors)
-                _selectionMode = 0
+                _keepMultLastRow = 0
 
                 If _hiddenCount > 0 Then
                     _parameters.KeepRowsCalcMultVar = _columnFactors(1).Var.VarNo
                     _parameters.KeepRowsCalcMultVarFormat = _columnFactors(1).Var.Format
                     _parameters.KeepRowsCalcMultVarDataType = _columnFactors(1).Var.DataType
-                    _selectionMode = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcMultVar, _reportColumnsPerPage)
+                    _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcMultVar, _reportColumnsPerPage)
                 End If
                 _parameters.KeepRowsCalcMultVal = CStr(PanelObjects(243).V(0))
                 _dataFilePath = StringTable.ReadString(946769) & _columnFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(
@@ -219,13 +219,13 @@ Partial Friend NotInheritable Class ChartNotesWriter
                 _parameters.RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, PanelObjects(244).V(0))
                 ReDim _weightFactors(1)
                 ProcDataHelpers.InitializeFactors(PanelObjects(244).V(0), 0, 0, _visibleCount, _weightFactors)
-                _displayMode = 0
+                _removeMultLastRow = 0
 
                 If _visibleCount > 0 Then
                     _parameters.RemoveRowsCalcMultVar = _weightFactors(1).Var.VarNo
                     _parameters.RemoveRowsCalcMultVarFormat = _weightFactors(1).Var.Format
                     _parameters.RemoveRowsCalcMultVarDataType = _weightFactors(1).Var.DataType
-                    _displayMode = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcMultVar, _reportColumnsPerPage)
+                    _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcMultVar, _reportColumnsPerPage)
                 End If
                 _parameters.RemoveRowsCalcMultVal = CStr(PanelObjects(245).V(0))
                 _dataFilePath = StringTable.ReadString(946769) & _weightFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(
@@ -364,12 +364,12 @@ Partial Friend NotInheritable Class ChartNotesWriter
         _parameters.PointLabelVar = SpecParser.ParseSingleIndex(0, PanelObjects(228).V(0))
         ReDim _interactionFactors(1)
         ProcDataHelpers.InitializeFactors(PanelObjects(228).V(0), 0, 0, _stepWindow, _interactionFactors)
-        _printOrientation = 0
+        _pointLabelLastRow = 0
         If _stepWindow > 0 Then
             _parameters.PointLabelVar = _interactionFactors(1).Var.VarNo
             _parameters.PointLabelVarFormat = _interactionFactors(1).Var.Format
             _parameters.PointLabelVarDataType = _interactionFactors(1).Var.DataType
-            _printOrientation = ProcDataHelpers.FindLastFilledRow(_parameters.PointLabelVar, _reportColumnsPerPage)
+            _pointLabelLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.PointLabelVar, _reportColumnsPerPage)
         End If
 
         If _parameters.InputType = 1 Then
@@ -545,12 +545,12 @@ Partial Friend NotInheritable Class ChartNotesWriter
                 _parameters.KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, PanelObjects(221).V(0))
                 ReDim _covariateFactors(1)
                 ProcDataHelpers.InitializeFactors(PanelObjects(221).V(0), 0, 0, _cursorIndex, _covariateFactors)
-                _decimalPlaces = 0
+                _keepOneLastRow = 0
                 If _cursorIndex > 0 Then
                     _parameters.KeepRowsCalcOneVar = _covariateFactors(1).Var.VarNo
                     _parameters.KeepRowsCalcOneVarFormat = _covariateFactors(1).Var.Format
                     _parameters.KeepRowsCalcOneVarDataType = _covariateFactors(1).Var.DataType
-                    _decimalPlaces = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcOneVar, _reportColumnsPerPage)
+                    _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcOneVar, _reportColumnsPerPage)
                 End If
                 _parameters.KeepRowsCalcOneVal = CStr(PanelObjects(222).V(0))
             End If
@@ -558,12 +558,12 @@ Partial Friend NotInheritable Class ChartNotesWriter
                 _parameters.RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, PanelObjects(223).V(0))
                 ReDim _responseFactors(1)
                 ProcDataHelpers.InitializeFactors(PanelObjects(223).V(0), 0, 0, _anchorIndex, _responseFactors)
-                _significantDigits = 0
+                _removeOneLastRow = 0
                 If _anchorIndex > 0 Then
                     _parameters.RemoveRowsCalcOneVar = _responseFactors(1).Var.VarNo
                     _parameters.RemoveRowsCalcOneVarFormat = _responseFactors(1).Var.Format
                     _parameters.RemoveRowsCalcOneVarDataType = _responseFactors(1).Var.DataType
-                    _significantDigits = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcOneVar, _reportColumnsPerPage)
+                    _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcOneVar, _reportColumnsPerPage)
                 End If
                 _parameters.RemoveRowsCalcOneVal = CStr(PanelObjects(224).V(0))
             End If
@@ -613,12 +613,12 @@ Partial Friend NotInheritable Class ChartNotesWriter
                 _parameters.StageVar = SpecParser.ParseSingleIndex(0, PanelObjects(227).V(0))
                 ReDim _blockFactors(1)
                 ProcDataHelpers.InitializeFactors(PanelObjects(227).V(0), 0, 0, _startIndex, _blockFactors)
-                _printMargin = 0
+                _stageLastRow = 0
                 If _startIndex > 0 Then
                     _parameters.StageVar = _blockFactors(1).Var.VarNo
                     _parameters.StageVarFormat = _blockFactors(1).Var.Format
                     _parameters.StageVarDataType = _blockFactors(1).Var.DataType
-                    _printMargin = ProcDataHelpers.FindLastFilledRow(_parameters.StageVar, _reportColumnsPerPage)
+                    _stageLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.StageVar, _reportColumnsPerPage)
                 End If
                 _parameters.CalcRows.Method = CalcMethodType.DefineStagesByVariable
             Else
@@ -629,12 +629,12 @@ Partial Friend NotInheritable Class ChartNotesWriter
                 _parameters.KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, PanelObjects(247).V(0))
                 ReDim _columnFactors(1)
                 ProcDataHelpers.InitializeFactors(PanelObjects(247).V(0), 0, 0, _hiddenCount, _columnFactors)
-                _selectionMode = 0
+                _keepMultLastRow = 0
                 If _hiddenCount > 0 Then
                     _parameters.KeepRowsCalcMultVar = _columnFactors(1).Var.VarNo
                     _parameters.KeepRowsCalcMultVarFormat = _columnFactors(1).Var.Format
                     _parameters.KeepRowsCalcMultVarDataType = _columnFactors(1).Var.DataType
-                    _selectionMode = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcMultVar, _reportColumnsPerPage)
+                    _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcMultVar, _reportColumnsPerPage)
                 End If
                 _parameters.KeepRowsCalcMultVal = CStr(PanelObjects(248).V(0))
                 _dataFilePath = StringTable.ReadString(946769) & _columnFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(
@@ -645,12 +645,12 @@ Partial Friend NotInheritable Class ChartNotesWriter
                 _parameters.RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, PanelObjects(249).V(0))
                 ReDim _weightFactors(1)
                 ProcDataHelpers.InitializeFactors(PanelObjects(249).V(0), 0, 0, _visibleCount, _weightFactors)
-                _displayMode = 0
+                _removeMultLastRow = 0
                 If _visibleCount > 0 Then
                     _parameters.RemoveRowsCalcMultVar = _weightFactors(1).Var.VarNo
                     _parameters.RemoveRowsCalcMultVarFormat = _weightFactors(1).Var.Format
                     _parameters.RemoveRowsCalcMultVarDataType = _weightFactors(1).Var.DataType
-                    _displayMode = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcMultVar, _reportColumnsPerPage)
+                    _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcMultVar, _reportColumnsPerPage)
                 End If
                 _parameters.RemoveRowsCalcMultVal = CStr(PanelObjects(250).V(0))
                 _dataFilePath = StringTable.ReadString(946769) & _weightFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(

@@ -132,22 +132,22 @@ Partial Friend NotInheritable Class ChartNotesWriter
 	Dim _matrixOrientation As Integer
 	Dim _matrixPrintMode As MatrixPrintHelpers.MatPrintType
 	Dim _printFontSize As Integer
-	Dim _printWidth As Integer
-	Dim _printHeight As Integer
-	Dim _printOrientation As Integer
-	Dim _printMargin As Integer
+	Dim _respLastRow As Integer
+	Dim _subgroupLastRow As Integer
+	Dim _pointLabelLastRow As Integer
+	Dim _stageLastRow As Integer
 	Dim _printPageNumber As Integer
 	Dim _columnTitles() As String
 	Dim _dataRowCount As Integer
 	Dim _centerLabel As String
 	Dim _baselineValue As Double
 	Dim _referenceValue As Double
-	Dim _decimalPlaces As Integer
-	Dim _significantDigits As Integer
+	Dim _keepOneLastRow As Integer
+	Dim _removeOneLastRow As Integer
 	Dim _sortDirection As Integer
 	Dim _filterMode As Integer
-	Dim _selectionMode As Integer
-	Dim _displayMode As Integer
+	Dim _keepMultLastRow As Integer
+	Dim _removeMultLastRow As Integer
 	Dim _exportFormat As Integer
 	Dim _colorScheme As Integer
 	Dim _legendPosition As Integer

@@ -52,16 +52,16 @@ Namespace Reporting
 			If _chartParams.StageType = 0 Then
 				If _chartParams.CalcRows.Method = 4 Then
 					' The parsed index is only a preliminary value. It is replaced by the resolved
-					' VarNo when the factor resolves, and _widthPixels stays 0 when it does not.
+					' VarNo when the factor resolves, and _keepOneLastRow stays 0 when it does not.
 					_chartParams.KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, (_panelObjects(217).V)(0))
 					ReDim _rowFactors(1)
 					Call ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _maxSpacing, _rowFactors)
-					_widthPixels = 0
+					_keepOneLastRow = 0
 					If _maxSpacing > 0 Then
 						_chartParams.KeepRowsCalcOneVar = _rowFactors(1).Var.VarNo
 						_chartParams.KeepRowsCalcOneVarFormat = _rowFactors(1).Var.Format
 						_chartParams.KeepRowsCalcOneVarDataType = _rowFactors(1).Var.DataType
-						_widthPixels = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, _printHeight)
+						_keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, _printHeight)
 					End If
 					_chartParams.KeepRowsCalcOneVal = _panelObjects(218).V(0)
 				End If
@@ -69,12 +69,12 @@ Namespace Reporting
 					_chartParams.RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, (_panelObjects(219).V)(0))
 					ReDim _columnFactors(1)
 					Call ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _fillMode, _columnFactors)
-					_heightPixels = 0
+					_removeOneLastRow = 0
 					If _fillMode > 0 Then
 						_chartParams.RemoveRowsCalcOneVar = _columnFactors(1).Var.VarNo
 						_chartParams.RemoveRowsCalcOneVarFormat = _columnFactors(1).Var.Format
 						_chartParams.RemoveRowsCalcOneVarDataType = _columnFactors(1).Var.DataType
-						_heightPixels = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, _printHeight)
+						_removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, _printHeight)
 					End If
 					_chartParams.RemoveRowsCalcOneVal = _panelObjects(220).V(0)
 				End If
@@ -96,12 +96,12 @@ Namespace Reporting
 					_chartParams.StageVar = SpecParser.ParseSingleIndex(0, (_panelObjects(227).V)(0))
 					ReDim _interactionFactors(1)
 					Call ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _runCount, _interactionFactors)
-					_maxRetries = 0
+					_stageLastRow = 0
 					If _runCount > 0 Then
 						_chartParams.StageVar = _interactionFactors(1).Var.VarNo
 						_chartParams.StageVarFormat = _interactionFactors(1).Var.Format
 						_chartParams.StageVarDataType = _interactionFactors(1).Var.DataType
-						_maxRetries = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, _printHeight)
+						_stageLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, _printHeight)
 					End If
 					' Method 7 marks stages taken from a stage variable, and method 6 marks stages
 					' given another way.
@@ -116,12 +116,12 @@ Namespace Reporting
 					_chartParams.KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, (_panelObjects(242).V)(0))
 					ReDim _blockFactors(1)
 					Call ProcDataHelpers.InitializeFactors(_panelObjects(242).V(0), 0, 0, _blurRadius, _blockFactors)
-					_rightPad = 0
+					_keepMultLastRow = 0
 					If _blurRadius > 0 Then
 						_chartParams.KeepRowsCalcMultVar = _blockFactors(1).Var.VarNo
 						_chartParams.KeepRowsCalcMultVarFormat = _blockFactors(1).Var.Format
 						_chartParams.KeepRowsCalcMultVarDataType = _blockFactors(1).Var.DataType
-						_rightPad = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, _printHeight)
+						_keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, _printHeight)
 					End If
 					_chartParams.KeepRowsCalcMultVal = _panelObjects(243).V(0)
 					_statusMessage = StringTable.ReadString(946769) + _blockFactors(1).VarNameLabel + StringTable.ReadString(946784) + ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcMultVal, _blockFactors(1))
@@ -130,12 +130,12 @@ Namespace Reporting
 					_chartParams.RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, (_panelObjects(244).V)(0))
 					ReDim _nestFactors(1)
 					Call ProcDataHelpers.InitializeFactors(_panelObjects(244).V(0), 0, 0, _tileSize, _nestFactors)
-					_bottomPad = 0
+					_removeMultLastRow = 0
 					If _tileSize > 0 Then
 						_chartParams.RemoveRowsCalcMultVar = _nestFactors(1).Var.VarNo
 						_chartParams.RemoveRowsCalcMultVarFormat = _nestFactors(1).Var.Format
 						_chartParams.RemoveRowsCalcMultVarDataType = _nestFactors(1).Var.DataType
-						_bottomPad = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, _printHeight)
+						_removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, _printHeight)
 					End If
 					_chartParams.RemoveRowsCalcMultVal = _panelObjects(245).V(0)
 					_statusMessage = StringTable.ReadString(946769) + _nestFactors(1).VarNameLabel + StringTable.ReadString(946801) + ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcMultVal, _nestFactors(1))
@@ -238,18 +238,18 @@ Namespace Reporting
 			If _modeIndex > 0 Then
 				_chartParams.LabelVar = _secondaryFactors(1).Var.VarNo
 				_chartParams.LabelVarFormat = _secondaryFactors(1).Var.Format
-				_dotsPerInch = ProcDataHelpers.FindLastFilledRow(_chartParams.LabelVar, _printHeight)
+				_labelLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.LabelVar, _printHeight)
 				Call ChartHelpers.PollForCancel()
 			End If
 			_chartParams.PointLabelVar = SpecParser.ParseSingleIndex(0, (_panelObjects(228).V)(0))
 			ReDim _covariateFactors(1)
 			Call ProcDataHelpers.InitializeFactors(_panelObjects(228).V(0), 0, 0, _baselineIndex, _covariateFactors)
-			_anchorIndex = 0
+			_pointLabelLastRow = 0
 			If _baselineIndex > 0 Then
 				_chartParams.PointLabelVar = _covariateFactors(1).Var.VarNo
 				_chartParams.PointLabelVarFormat = _covariateFactors(1).Var.Format
 				_chartParams.PointLabelVarDataType = _covariateFactors(1).Var.DataType
-				_anchorIndex = ProcDataHelpers.FindLastFilledRow(_chartParams.PointLabelVar, _printHeight)
+				_pointLabelLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.PointLabelVar, _printHeight)
 			End If
 			If _chartParams.NumVars < 1 Then
 				_errorMessage = StringTable.ReadString(835158)
@@ -356,12 +356,12 @@ Namespace Reporting
 					_chartParams.KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, (_panelObjects(221).V)(0))
 					ReDim _rowFactors(1)
 					Call ProcDataHelpers.InitializeFactors(_panelObjects(221).V(0), 0, 0, _maxSpacing, _rowFactors)
-					_widthPixels = 0
+					_keepOneLastRow = 0
 					If _maxSpacing > 0 Then
 						_chartParams.KeepRowsCalcOneVar = _rowFactors(1).Var.VarNo
 						_chartParams.KeepRowsCalcOneVarFormat = _rowFactors(1).Var.Format
 						_chartParams.KeepRowsCalcOneVarDataType = _rowFactors(1).Var.DataType
-						_widthPixels = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, _printHeight)
+						_keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, _printHeight)
 					End If
 					_chartParams.KeepRowsCalcOneVal = _panelObjects(222).V(0)
 				End If
@@ -369,12 +369,12 @@ Namespace Reporting
 					_chartParams.RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, (_panelObjects(223).V)(0))
 					ReDim _columnFactors(1)
 					Call ProcDataHelpers.InitializeFactors(_panelObjects(223).V(0), 0, 0, _fillMode, _columnFactors)
-					_heightPixels = 0
+					_removeOneLastRow = 0
 					If _fillMode > 0 Then
 						_chartParams.RemoveRowsCalcOneVar = _columnFactors(1).Var.VarNo
 						_chartParams.RemoveRowsCalcOneVarFormat = _columnFactors(1).Var.Format
 						_chartParams.RemoveRowsCalcOneVarDataType = _columnFactors(1).Var.DataType
-						_heightPixels = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, _printHeight)
+						_removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, _printHeight)
 					End If
 					_chartParams.RemoveRowsCalcOneVal = _panelObjects(224).V(0)
 				End If
@@ -394,12 +394,12 @@ Namespace Reporting
 					_chartParams.StageVar = SpecParser.ParseSingleIndex(0, (_panelObjects(227).V)(0))
 					ReDim _interactionFactors(1)
 					Call ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _runCount, _interactionFactors)
-					_maxRetries = 0
+					_stageLastRow = 0
 					If _runCount > 0 Then
 						_chartParams.StageVar = _interactionFactors(1).Var.VarNo
 						_chartParams.StageVarFormat = _interactionFactors(1).Var.Format
 						_chartParams.StageVarDataType = _interactionFactors(1).Var.DataType
-						_maxRetries = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, _printHeight)
+						_stageLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, _printHeight)
 					End If
 					_chartParams.CalcRows.Method = 7
 				Else
@@ -410,12 +410,12 @@ Namespace Reporting
 					_chartParams.KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, (_panelObjects(247).V)(0))
 					ReDim _blockFactors(1)
 					Call ProcDataHelpers.InitializeFactors(_panelObjects(247).V(0), 0, 0, _blurRadius, _blockFactors)
-					_rightPad = 0
+					_keepMultLastRow = 0
 					If _blurRadius > 0 Then
 						_chartParams.KeepRowsCalcMultVar = _blockFactors(1).Var.VarNo
 						_chartParams.KeepRowsCalcMultVarFormat = _blockFactors(1).Var.Format
 						_chartParams.KeepRowsCalcMultVarDataType = _blockFactors(1).Var.DataType
-						_rightPad = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, _printHeight)
+						_keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, _printHeight)
 					End If
 					_chartParams.KeepRowsCalcMultVal = _panelObjects(248).V(0)
 					_statusMessage = StringTable.ReadString(946769) + _blockFactors(1).VarNameLabel + StringTable.ReadString(946784) + ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcMultVal, _blockFactors(1))
@@ -424,12 +424,12 @@ Namespace Reporting
 					_chartParams.RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, (_panelObjects(249).V)(0))
 					ReDim _nestFactors(1)
 					Call ProcDataHelpers.InitializeFactors(_panelObjects(249).V(0), 0, 0, _tileSize, _nestFactors)
-					_bottomPad = 0
+					_removeMultLastRow = 0
 					If _tileSize > 0 Then
 						_chartParams.RemoveRowsCalcMultVar = _nestFactors(1).Var.VarNo
 						_chartParams.RemoveRowsCalcMultVarFormat = _nestFactors(1).Var.Format
 						_chartParams.RemoveRowsCalcMultVarDataType = _nestFactors(1).Var.DataType
-						_bottomPad = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, _printHeight)
+						_removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, _printHeight)
 					End If
 					_chartParams.RemoveRowsCalcMultVal = _panelObjects(250).V(0)
 					_statusMessage = StringTable.ReadString(946769) + _nestFactors(1).VarNameLabel + StringTable.ReadString(946801) + ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcMultVal, _nestFactors(1))

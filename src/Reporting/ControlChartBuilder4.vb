@@ -72,7 +72,7 @@ Partial Friend NotInheritable Class ControlChartBuilder4
   Dim _errorMessage As String
   Dim _printWidth As Integer
   Dim _printHeight As Integer
-  Dim _dotsPerInch As Integer
+  Dim _labelLastRow As Integer
   Dim _pageNumber As Integer
   Dim _innerRadius As Double
   Dim _outerRadius As Double
@@ -149,7 +149,7 @@ Partial Friend NotInheritable Class ControlChartBuilder4
   Dim _rowPosition As Integer
   Dim _columnPosition As Integer
   Dim _isDirty As Boolean
-  Dim _maxRetries As Integer
+  Dim _stageLastRow As Integer
   Dim _statusMessage As String
   Dim _rowFactors() As Factors.FactorType
   Dim _columnFactors() As Factors.FactorType
@@ -159,12 +159,12 @@ Partial Friend NotInheritable Class ControlChartBuilder4
   Dim _nestFactors() As Factors.FactorType
   Dim _crossFactors() As Factors.FactorType
   Dim _extraFactors() As Factors.FactorType
-  Dim _widthPixels As Integer
-  Dim _heightPixels As Integer
+  Dim _keepOneLastRow As Integer
+  Dim _removeOneLastRow As Integer
   Dim _leftPad As Integer
   Dim _topPad As Integer
-  Dim _rightPad As Integer
-  Dim _bottomPad As Integer
+  Dim _keepMultLastRow As Integer
+  Dim _removeMultLastRow As Integer
   Dim _gapSize As Integer
   Dim _minSpacing As Integer
   Dim _maxSpacing As Integer
@@ -182,7 +182,7 @@ Partial Friend NotInheritable Class ControlChartBuilder4
   Dim _toleranceDigits As Integer
   Dim _covariateFactors() As Factors.FactorType
   Dim _baselineIndex As Integer
-  Dim _anchorIndex As Integer
+  Dim _pointLabelLastRow As Integer
   Dim _exportHeaders() As String
   Dim _exportFooters() As String
   Dim _exportRowCount As Integer
