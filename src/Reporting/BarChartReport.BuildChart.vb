@@ -183,7 +183,7 @@ Partial Friend NotInheritable Class BarChartReport
                     If _parameters.LabelVar > 0 Then
                         StatusLabel = CStr(_cellGrid(row, _parameters.SubgroupSize + 1))
                         If StatusLabel > "" Then
-                            _xbarLabels(_parameters.obscount) = ProcDataHelpers.FormatValue(StatusLabel, _factorsA(1))
+                            _xbarLabels(_parameters.obscount) = ProcDataHelpers.FormatValue(StatusLabel, _labelVarFactors(1))
                         Else
                             _xbarLabels(_parameters.obscount) = Format(row, "")
                         End If
@@ -193,7 +193,7 @@ Partial Friend NotInheritable Class BarChartReport
                     If _parameters.PointLabelVar > 0 Then
                         StatusLabel = CStr(_cellGrid(row, _parameters.SubgroupSize + 2))
                         If StatusLabel > "" Then
-                            _tableHeaders(_parameters.obscount) = ProcDataHelpers.FormatValue(StatusLabel, _factorsD(1))
+                            _tableHeaders(_parameters.obscount) = ProcDataHelpers.FormatValue(StatusLabel, _pointLabelVarFactors(1))
                         Else
                             _tableHeaders(_parameters.obscount) = ""
                         End If
@@ -369,7 +369,7 @@ Partial Friend NotInheritable Class BarChartReport
                             If _parameters.LabelVar > 0 Then
                                 StatusLabel = CStr(_attachedObjects(_parameters.LabelVar))
                                 If StatusLabel > "" Then
-                                    _xbarLabels(_parameters.obscount) = ProcDataHelpers.FormatValue(StatusLabel, _factorsA(1))
+                                    _xbarLabels(_parameters.obscount) = ProcDataHelpers.FormatValue(StatusLabel, _labelVarFactors(1))
                                 Else
                                     _xbarLabels(_parameters.obscount) = Format(_currentRow, "")
                                 End If
@@ -379,7 +379,7 @@ Partial Friend NotInheritable Class BarChartReport
                             If _parameters.PointLabelVar > 0 Then
                                 StatusLabel = CStr(_attachedObjects(_parameters.PointLabelVar))
                                 If StatusLabel > "" Then
-                                    _tableHeaders(_parameters.obscount) = ProcDataHelpers.FormatValue(StatusLabel, _factorsD(1))
+                                    _tableHeaders(_parameters.obscount) = ProcDataHelpers.FormatValue(StatusLabel, _pointLabelVarFactors(1))
                                 Else
                                     _tableHeaders(_parameters.obscount) = ""
                                 End If

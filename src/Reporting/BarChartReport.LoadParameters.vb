@@ -95,16 +95,16 @@ Partial Friend NotInheritable Class BarChartReport
             End With
             ' The variable fields are copied only when InitializeFactors reports at least one
             ' factor. Otherwise RespVar keeps the parsed index and _respLastRow stays 0.
-            ReDim _factorsB(1)
-            ProcDataHelpers.InitializeFactors(_panelObjects(208).V(0), 0, 0, _legendColumns, _factorsB)
+            ReDim _respVarFactors(1)
+            ProcDataHelpers.InitializeFactors(_panelObjects(208).V(0), 0, 0, _respVarCount, _respVarFactors)
 
             _respLastRow = 0
-            If _legendColumns > 0 Then
-                _parameters.RespVar = _factorsB(1).Var.VarNo
-                _parameters.RespVarFormat = _factorsB(1).Var.Format
-                _parameters.RespVarDataType = _factorsB(1).Var.DataType
+            If _respVarCount > 0 Then
+                _parameters.RespVar = _respVarFactors(1).Var.VarNo
+                _parameters.RespVarFormat = _respVarFactors(1).Var.Format
+                _parameters.RespVarDataType = _respVarFactors(1).Var.DataType
                 _respLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RespVar, _topOffset)
-                _fileName = _factorsB(1).VarNameLabel
+                _fileName = _respVarFactors(1).VarNameLabel
             End If
             If _chartVariant = 2 Then
                 _parameters.SubgroupType = 1
@@ -115,14 +115,14 @@ Partial Friend NotInheritable Class BarChartReport
                 With _parameters
                     .SubgroupVar = SpecParser.ParseSingleIndex(0, _panelObjects(209).V(0))
                 End With
-                ReDim _factorsC(1)
-                ProcDataHelpers.InitializeFactors(_panelObjects(209).V(0), 0, 0, _legendRows, _factorsC)
+                ReDim _subgroupVarFactors(1)
+                ProcDataHelpers.InitializeFactors(_panelObjects(209).V(0), 0, 0, _subgroupVarCount, _subgroupVarFactors)
 
                 _subgroupLastRow = 0
-                If _legendRows > 0 Then
-                    _parameters.SubgroupVar = _factorsC(1).Var.VarNo
-                    _parameters.SubgroupVarFormat = _factorsC(1).Var.Format
-                    _parameters.SubgroupVarDataType = _factorsC(1).Var.DataType
+                If _subgroupVarCount > 0 Then
+                    _parameters.SubgroupVar = _subgroupVarFactors(1).Var.VarNo
+                    _parameters.SubgroupVarFormat = _subgroupVarFactors(1).Var.Format
+                    _parameters.SubgroupVarDataType = _subgroupVarFactors(1).Var.DataType
                     _subgroupLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.SubgroupVar, _topOffset)
                 End If
             ElseIf _chartVariant = 2 Then
@@ -141,13 +141,13 @@ Partial Friend NotInheritable Class BarChartReport
                 With _parameters
                     .KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(217).V(0))
                 End With
-                ReDim _factorsG(1)
-                ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _labelCount, _factorsG)
+                ReDim _keepOneVarFactors(1)
+                ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _keepOneVarCount, _keepOneVarFactors)
                 _keepOneLastRow = 0
-                If _labelCount > 0 Then
-                    _parameters.KeepRowsCalcOneVar = _factorsG(1).Var.VarNo
-                    _parameters.KeepRowsCalcOneVarFormat = _factorsG(1).Var.Format
-                    _parameters.KeepRowsCalcOneVarDataType = _factorsG(1).Var.DataType
+                If _keepOneVarCount > 0 Then
+                    _parameters.KeepRowsCalcOneVar = _keepOneVarFactors(1).Var.VarNo
+                    _parameters.KeepRowsCalcOneVarFormat = _keepOneVarFactors(1).Var.Format
+                    _parameters.KeepRowsCalcOneVarDataType = _keepOneVarFactors(1).Var.DataType
                     _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcOneVar, _topOffset)
                 End If
                 _parameters.KeepRowsCalcOneVal = _panelObjects(218).V(0)
@@ -156,13 +156,13 @@ Partial Friend NotInheritable Class BarChartReport
                 With _parameters
                     .RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(219).V(0))
                 End With
-                ReDim _factorsH(1)
-                ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _markerStyle, _factorsH)
+                ReDim _removeOneVarFactors(1)
+                ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _removeOneVarCount, _removeOneVarFactors)
                 _removeOneLastRow = 0
-                If _markerStyle > 0 Then
-                    _parameters.RemoveRowsCalcOneVar = _factorsH(1).Var.VarNo
-                    _parameters.RemoveRowsCalcOneVarFormat = _factorsH(1).Var.Format
-                    _parameters.RemoveRowsCalcOneVarDataType = _factorsH(1).Var.DataType
+                If _removeOneVarCount > 0 Then
+                    _parameters.RemoveRowsCalcOneVar = _removeOneVarFactors(1).Var.VarNo
+                    _parameters.RemoveRowsCalcOneVarFormat = _removeOneVarFactors(1).Var.Format
+                    _parameters.RemoveRowsCalcOneVarDataType = _removeOneVarFactors(1).Var.DataType
                     _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcOneVar, _topOffset)
                 End If
                 _parameters.RemoveRowsCalcOneVal = _panelObjects(220).V(0)
@@ -176,11 +176,11 @@ Partial Friend NotInheritable Class BarChartReport
                     Case 2
                     Case 3
                     Case 4
-                        ' This uses _factorsG(1), which was sized just above under the same method
-                        ' 4 condition. Likewise _factorsH(1) is used only for method 5.
-                        _baseLabel = StringTable.ReadString(946769) & _factorsG(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcOneVal, _factorsG(1))
+                        ' This uses _keepOneVarFactors(1), which was sized just above under the same method
+                        ' 4 condition. Likewise _removeOneVarFactors(1) is used only for method 5.
+                        _baseLabel = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcOneVal, _keepOneVarFactors(1))
                     Case 5
-                        _baseLabel = StringTable.ReadString(946769) & _factorsH(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcOneVal, _factorsH(1))
+                        _baseLabel = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
                 End Select
             Else
                 Select Case _parameters.CalcRows.Method
@@ -193,9 +193,9 @@ Partial Friend NotInheritable Class BarChartReport
                     Case 3
                         _baseLabel = StringTable.ReadString(938334) & _backupPath & StringTable.ReadString(946924) & _panelObjects(163).V(0) & StringTable.ReadString(946911)
                     Case 4
-                        _baseLabel = StringTable.ReadString(946769) & _factorsG(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcOneVal, _factorsG(1))
+                        _baseLabel = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcOneVal, _keepOneVarFactors(1))
                     Case 5
-                        _baseLabel = StringTable.ReadString(946769) & _factorsH(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcOneVal, _factorsH(1))
+                        _baseLabel = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
                 End Select
             End If
         End If
@@ -308,13 +308,13 @@ Partial Friend NotInheritable Class BarChartReport
         With _parameters
             .LabelVar = SpecParser.ParseSingleIndex(0, _panelObjects(2).V(0))
         End With
-        ReDim _factorsA(1)
-        ProcDataHelpers.InitializeFactors(_panelObjects(2).V(0), 0, 0, _subsetEnd, _factorsA)
+        ReDim _labelVarFactors(1)
+        ProcDataHelpers.InitializeFactors(_panelObjects(2).V(0), 0, 0, _labelVarCount, _labelVarFactors)
 
         _printCopies = 0
-        If _subsetEnd > 0 Then
-            _parameters.LabelVar = _factorsA(1).Var.VarNo
-            _parameters.LabelVarFormat = _factorsA(1).Var.Format
+        If _labelVarCount > 0 Then
+            _parameters.LabelVar = _labelVarFactors(1).Var.VarNo
+            _parameters.LabelVarFormat = _labelVarFactors(1).Var.Format
             _printCopies = ProcDataHelpers.FindLastFilledRow(_parameters.LabelVar, _topOffset)
         End If
 
@@ -322,14 +322,14 @@ Partial Friend NotInheritable Class BarChartReport
         With _parameters
             .PointLabelVar = SpecParser.ParseSingleIndex(0, _panelObjects(228).V(0))
         End With
-        ReDim _factorsD(1)
-        ProcDataHelpers.InitializeFactors(_panelObjects(228).V(0), 0, 0, _axisIndex, _factorsD)
+        ReDim _pointLabelVarFactors(1)
+        ProcDataHelpers.InitializeFactors(_panelObjects(228).V(0), 0, 0, _pointLabelVarCount, _pointLabelVarFactors)
 
         _pointLabelLastRow = 0
-        If _axisIndex > 0 Then
-            _parameters.PointLabelVar = _factorsD(1).Var.VarNo
-            _parameters.PointLabelVarFormat = _factorsD(1).Var.Format
-            _parameters.PointLabelVarDataType = _factorsD(1).Var.DataType
+        If _pointLabelVarCount > 0 Then
+            _parameters.PointLabelVar = _pointLabelVarFactors(1).Var.VarNo
+            _parameters.PointLabelVarFormat = _pointLabelVarFactors(1).Var.Format
+            _parameters.PointLabelVarDataType = _pointLabelVarFactors(1).Var.DataType
             _pointLabelLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.PointLabelVar, _topOffset)
         End If
 
@@ -358,7 +358,7 @@ Partial Friend NotInheritable Class BarChartReport
             ProcDataHelpers.ReadVarInfoFromActiveSheet(AppEnums.SettingKey.Three, _parameters.LabelVar, _varInfo)
             _exclusionCount = _parameters.NumVars + 1
             ReDim Preserve _factorsO(_exclusionCount)
-            _factorsO(_exclusionCount) = _factorsA(1)
+            _factorsO(_exclusionCount) = _labelVarFactors(1)
         Else
             _exclusionCount = _parameters.NumVars
         End If
@@ -367,7 +367,7 @@ Partial Friend NotInheritable Class BarChartReport
             ProcDataHelpers.ReadVarInfoFromActiveSheet(AppEnums.SettingKey.Three, _parameters.PointLabelVar, _varInfo)
             _exclusionCount = _parameters.NumVars + 2
             ReDim Preserve _factorsO(_exclusionCount)
-            _factorsO(_exclusionCount) = _factorsD(1)
+            _factorsO(_exclusionCount) = _pointLabelVarFactors(1)
         End If
 
         ' Index 0 of _seriesNames and _seriesLabels is a header entry, so the variables fill slots
@@ -474,13 +474,13 @@ Partial Friend NotInheritable Class BarChartReport
                 With _parameters
                     .KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(217).V(0))
                 End With
-                ReDim _factorsG(1)
-                ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _labelCount, _factorsG)
+                ReDim _keepOneVarFactors(1)
+                ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _keepOneVarCount, _keepOneVarFactors)
                 _keepOneLastRow = 0
-                If _labelCount > 0 Then
-                    _parameters.KeepRowsCalcOneVar = _factorsG(1).Var.VarNo
-                    _parameters.KeepRowsCalcOneVarFormat = _factorsG(1).Var.Format
-                    _parameters.KeepRowsCalcOneVarDataType = _factorsG(1).Var.DataType
+                If _keepOneVarCount > 0 Then
+                    _parameters.KeepRowsCalcOneVar = _keepOneVarFactors(1).Var.VarNo
+                    _parameters.KeepRowsCalcOneVarFormat = _keepOneVarFactors(1).Var.Format
+                    _parameters.KeepRowsCalcOneVarDataType = _keepOneVarFactors(1).Var.DataType
                     _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcOneVar, _topOffset)
                 End If
                 _parameters.KeepRowsCalcOneVal = _panelObjects(218).V(0)
@@ -489,13 +489,13 @@ Partial Friend NotInheritable Class BarChartReport
                 With _parameters
                     .RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(219).V(0))
                 End With
-                ReDim _factorsH(1)
-                ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _markerStyle, _factorsH)
+                ReDim _removeOneVarFactors(1)
+                ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _removeOneVarCount, _removeOneVarFactors)
                 _removeOneLastRow = 0
-                If _markerStyle > 0 Then
-                    _parameters.RemoveRowsCalcOneVar = _factorsH(1).Var.VarNo
-                    _parameters.RemoveRowsCalcOneVarFormat = _factorsH(1).Var.Format
-                    _parameters.RemoveRowsCalcOneVarDataType = _factorsH(1).Var.DataType
+                If _removeOneVarCount > 0 Then
+                    _parameters.RemoveRowsCalcOneVar = _removeOneVarFactors(1).Var.VarNo
+                    _parameters.RemoveRowsCalcOneVarFormat = _removeOneVarFactors(1).Var.Format
+                    _parameters.RemoveRowsCalcOneVarDataType = _removeOneVarFactors(1).Var.DataType
                     _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcOneVar, _topOffset)
                 End If
                 _parameters.RemoveRowsCalcOneVal = _panelObjects(220).V(0)
@@ -507,9 +507,9 @@ Partial Friend NotInheritable Class BarChartReport
                     Case 2
                     Case 3
                     Case 4
-                        _baseLabel = StringTable.ReadString(946769) & _factorsG(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcOneVal, _factorsG(1))
+                        _baseLabel = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcOneVal, _keepOneVarFactors(1))
                     Case 5
-                        _baseLabel = StringTable.ReadString(946769) & _factorsH(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcOneVal, _factorsH(1))
+                        _baseLabel = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
                 End Select
             Else
                 Select Case _parameters.CalcRows.Method
@@ -522,9 +522,9 @@ Partial Friend NotInheritable Class BarChartReport
                     Case 3
                         _baseLabel = StringTable.ReadString(938334) & _backupPath & StringTable.ReadString(946924) & _panelObjects(163).V(0) & StringTable.ReadString(946911)
                     Case 4
-                        _baseLabel = StringTable.ReadString(946769) & _factorsG(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcOneVal, _factorsG(1))
+                        _baseLabel = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcOneVal, _keepOneVarFactors(1))
                     Case 5
-                        _baseLabel = StringTable.ReadString(946769) & _factorsH(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcOneVal, _factorsH(1))
+                        _baseLabel = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
                 End Select
             End If
         End If

@@ -104,14 +104,14 @@ Partial Friend NotInheritable Class BarChartReport
 	Dim _decimalPlaces As Integer
 	Dim _histogramBinWidth As Double
 	Dim _curveScale As Double
-	Dim _factorsA As Factors.FactorType()
-	Dim _factorsB As Factors.FactorType()
-	Dim _factorsC As Factors.FactorType()
-	Dim _factorsD As Factors.FactorType()
+	Dim _labelVarFactors As Factors.FactorType()
+	Dim _respVarFactors As Factors.FactorType()
+	Dim _subgroupVarFactors As Factors.FactorType()
+	Dim _pointLabelVarFactors As Factors.FactorType()
 	Dim _factorsE As Factors.FactorType()
 	Dim _factorsF As Factors.FactorType()
-	Dim _factorsG As Factors.FactorType()
-	Dim _factorsH As Factors.FactorType()
+	Dim _keepOneVarFactors As Factors.FactorType()
+	Dim _removeOneVarFactors As Factors.FactorType()
 	Dim _factorsI As Factors.FactorType()
 	Dim _factorsJ As Factors.FactorType()
 	Dim _factorsK As Factors.FactorType()
@@ -161,20 +161,20 @@ Partial Friend NotInheritable Class BarChartReport
 	Dim _residuals As Double()
 	Dim _dataSetIndex As Integer
 	Dim _subsetStart As Integer
-	Dim _subsetEnd As Integer
+	Dim _labelVarCount As Integer
 	Dim _sortOrder As Integer
 	Dim _sortKey As Integer
 	Dim _groupIndex As Integer
 	Dim _groupStart As Integer
 	Dim _groupEnd As Integer
 	Dim _legendPosition As Integer
-	Dim _legendColumns As Integer
-	Dim _legendRows As Integer
-	Dim _axisIndex As Integer
+	Dim _respVarCount As Integer
+	Dim _subgroupVarCount As Integer
+	Dim _pointLabelVarCount As Integer
 	Dim _axisCount As Integer
 	Dim _labelIndex As Integer
-	Dim _labelCount As Integer
-	Dim _markerStyle As Integer
+	Dim _keepOneVarCount As Integer
+	Dim _removeOneVarCount As Integer
 	Dim _markerColor As Integer
 	Dim _lineStyle As Integer
 	Dim _lineColor As Integer

@@ -74,21 +74,21 @@ Partial Friend NotInheritable Class ChartBuilder2
 
             With _parameters
                 .RespVar = SpecParser.ParseSingleIndex(0, _panelObjects(208).V(0))
-                _columnFactors = New Factors.FactorType(1) {}
+                _respVarFactors = New Factors.FactorType(1) {}
                 ' If nothing is selected, the count stays 0 and the index parsed above is kept.
                 ' Otherwise the first factor's column, format and type replace it. The same
                 ' pattern repeats for every variable picker below.
-                ProcDataHelpers.InitializeFactors(_panelObjects(208).V(0), 0, 0, _viewWidth, _columnFactors)
+                ProcDataHelpers.InitializeFactors(_panelObjects(208).V(0), 0, 0, _respVarCount, _respVarFactors)
 
                 _respLastRow = 0
-                If _viewWidth > 0 Then
-                    _parameters.RespVar = _columnFactors(1).Var.VarNo
-                    _parameters.RespVarFormat = _columnFactors(1).Var.Format
-                    _parameters.RespVarDataType = _columnFactors(1).Var.DataType
+                If _respVarCount > 0 Then
+                    _parameters.RespVar = _respVarFactors(1).Var.VarNo
+                    _parameters.RespVarFormat = _respVarFactors(1).Var.Format
+                    _parameters.RespVarDataType = _respVarFactors(1).Var.DataType
 
                     _respLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RespVar, _pageNumber)
 
-                    _formulaText = _columnFactors(1).VarNameLabel
+                    _formulaText = _respVarFactors(1).VarNameLabel
                 End If
 
             End With
@@ -98,13 +98,13 @@ Partial Friend NotInheritable Class ChartBuilder2
 
                 With _parameters
                     .SubgroupVar = SpecParser.ParseSingleIndex(0, _panelObjects(209).V(0))
-                    _depthFactors = New Factors.FactorType(1) {}
-                    ProcDataHelpers.InitializeFactors(_panelObjects(209).V(0), 0, 0, _viewHeight, _depthFactors)
+                    _subgroupVarFactors = New Factors.FactorType(1) {}
+                    ProcDataHelpers.InitializeFactors(_panelObjects(209).V(0), 0, 0, _subgroupVarCount, _subgroupVarFactors)
                     _subgroupLastRow = 0
-                    If _viewHeight > 0 Then
-                        _parameters.SubgroupVar = _depthFactors(1).Var.VarNo
-                        _parameters.SubgroupVarFormat = _depthFactors(1).Var.Format
-                        _parameters.SubgroupVarDataType = _depthFactors(1).Var.DataType
+                    If _subgroupVarCount > 0 Then
+                        _parameters.SubgroupVar = _subgroupVarFactors(1).Var.VarNo
+                        _parameters.SubgroupVarFormat = _subgroupVarFactors(1).Var.Format
+                        _parameters.SubgroupVarDataType = _subgroupVarFactors(1).Var.DataType
                         _subgroupLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.SubgroupVar, _pageNumber)
                     End If
 
@@ -127,13 +127,13 @@ Partial Friend NotInheritable Class ChartBuilder2
 
                 With _parameters
                     .KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(217).V(0))
-                    _crossFactors = New Factors.FactorType(1) {}
-                    ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _anchorX, _crossFactors)
+                    _keepOneVarFactors = New Factors.FactorType(1) {}
+                    ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _keepOneVarCount, _keepOneVarFactors)
                     _keepOneLastRow = 0
-                    If _anchorX > 0 Then
-                        _parameters.KeepRowsCalcOneVar = _crossFactors(1).Var.VarNo
-                        _parameters.KeepRowsCalcOneVarFormat = _crossFactors(1).Var.Format
-                        _parameters.KeepRowsCalcOneVarDataType = _crossFactors(1).Var.DataType
+                    If _keepOneVarCount > 0 Then
+                        _parameters.KeepRowsCalcOneVar = _keepOneVarFactors(1).Var.VarNo
+                        _parameters.KeepRowsCalcOneVarFormat = _keepOneVarFactors(1).Var.Format
+                        _parameters.KeepRowsCalcOneVarDataType = _keepOneVarFactors(1).Var.DataType
                         _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcOneVar, _pageNumber)
                     End If
 
@@ -145,13 +145,13 @@ Partial Friend NotInheritable Class ChartBuilder2
 
                 With _parameters
                     .RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(219).V(0))
-                    _interactionFactors = New Factors.FactorType(1) {}
-                    ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _anchorY, _interactionFactors)
+                    _removeOneVarFactors = New Factors.FactorType(1) {}
+                    ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _removeOneVarCount, _removeOneVarFactors)
                     _removeOneLastRow = 0
-                    If _anchorY > 0 Then
-                        _parameters.RemoveRowsCalcOneVar = _interactionFactors(1).Var.VarNo
-                        _parameters.RemoveRowsCalcOneVarFormat = _interactionFactors(1).Var.Format
-                        _parameters.RemoveRowsCalcOneVarDataType = _interactionFactors(1).Var.DataType
+                    If _removeOneVarCount > 0 Then
+                        _parameters.RemoveRowsCalcOneVar = _removeOneVarFactors(1).Var.VarNo
+                        _parameters.RemoveRowsCalcOneVarFormat = _removeOneVarFactors(1).Var.Format
+                        _parameters.RemoveRowsCalcOneVarDataType = _removeOneVarFactors(1).Var.DataType
                         _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcOneVar, _pageNumber)
                     End If
 
@@ -176,10 +176,10 @@ Partial Friend NotInheritable Class ChartBuilder2
                     Case 4
                         _parameters.CalcRows.RowKeepMethod = 1
                         ' Keep and remove both set RowKeepMethod to 1 here.
-                        _fileName = StringTable.ReadString(946769) & _crossFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcOneVal, _crossFactors(1))
+                        _fileName = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcOneVal, _keepOneVarFactors(1))
                     Case 5
                         _parameters.CalcRows.RowKeepMethod = 1
-                        _fileName = StringTable.ReadString(946769) & _interactionFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcOneVal, _interactionFactors(1))
+                        _fileName = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
                     Case Else
 
                 End Select
@@ -196,9 +196,9 @@ Partial Friend NotInheritable Class ChartBuilder2
                 Case 3
                     _fileName = StringTable.ReadString(1018302) & _panelObjects(163).V(0) & StringTable.ReadString(946911)
                 Case 4
-                    _fileName = StringTable.ReadString(946769) & _crossFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcOneVal, _crossFactors(1))
+                    _fileName = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcOneVal, _keepOneVarFactors(1))
                 Case 5
-                    _fileName = StringTable.ReadString(946769) & _interactionFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcOneVal, _interactionFactors(1))
+                    _fileName = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
             End Select
         Else
             _parameters.CalcRows.RowKeepMethod = _panelObjects(241).V(0)
@@ -206,13 +206,13 @@ Partial Friend NotInheritable Class ChartBuilder2
 
                 With _parameters
                     .StageVar = SpecParser.ParseSingleIndex(0, _panelObjects(227).V(0))
-                    _blockFactors = New Factors.FactorType(1) {}
-                    ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _scaleX, _blockFactors)
+                    _stageVarFactors = New Factors.FactorType(1) {}
+                    ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _stageVarCount, _stageVarFactors)
                     _stageLastRow = 0
-                    If _scaleX > 0 Then
-                        _parameters.StageVar = _blockFactors(1).Var.VarNo
-                        _parameters.StageVarFormat = _blockFactors(1).Var.Format
-                        _parameters.StageVarDataType = _blockFactors(1).Var.DataType
+                    If _stageVarCount > 0 Then
+                        _parameters.StageVar = _stageVarFactors(1).Var.VarNo
+                        _parameters.StageVarFormat = _stageVarFactors(1).Var.Format
+                        _parameters.StageVarDataType = _stageVarFactors(1).Var.DataType
                         _stageLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.StageVar, _pageNumber)
                     End If
 
@@ -230,39 +230,39 @@ Partial Friend NotInheritable Class ChartBuilder2
 
                 With _parameters
                     .KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(242).V(0))
-                    _fixedFactors = New Factors.FactorType(1) {}
-                    ProcDataHelpers.InitializeFactors(_panelObjects(242).V(0), 0, 0, _clipWidth, _fixedFactors)
+                    _keepMultVarFactors = New Factors.FactorType(1) {}
+                    ProcDataHelpers.InitializeFactors(_panelObjects(242).V(0), 0, 0, _keepMultVarCount, _keepMultVarFactors)
                     _keepMultLastRow = 0
-                    If _clipWidth > 0 Then
-                        _parameters.KeepRowsCalcMultVar = _fixedFactors(1).Var.VarNo
-                        _parameters.KeepRowsCalcMultVarFormat = _fixedFactors(1).Var.Format
-                        _parameters.KeepRowsCalcMultVarDataType = _fixedFactors(1).Var.DataType
+                    If _keepMultVarCount > 0 Then
+                        _parameters.KeepRowsCalcMultVar = _keepMultVarFactors(1).Var.VarNo
+                        _parameters.KeepRowsCalcMultVarFormat = _keepMultVarFactors(1).Var.Format
+                        _parameters.KeepRowsCalcMultVarDataType = _keepMultVarFactors(1).Var.DataType
                         _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcMultVar, _pageNumber)
                     End If
 
                 End With
 
                 _parameters.KeepRowsCalcMultVal = _panelObjects(243).V(0)
-                _fileName = StringTable.ReadString(946769) & _fixedFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcMultVal, _fixedFactors(1))
+                _fileName = StringTable.ReadString(946769) & _keepMultVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcMultVal, _keepMultVarFactors(1))
             End If
             If _parameters.CalcRows.RowKeepMethod = 2 Then
 
                 With _parameters
                     .RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(244).V(0))
-                    _extraFactors = New Factors.FactorType(1) {}
-                    ProcDataHelpers.InitializeFactors(_panelObjects(244).V(0), 0, 0, _clipHeight, _extraFactors)
+                    _removeMultVarFactors = New Factors.FactorType(1) {}
+                    ProcDataHelpers.InitializeFactors(_panelObjects(244).V(0), 0, 0, _removeMultVarCount, _removeMultVarFactors)
                     _removeMultLastRow = 0
-                    If _clipHeight > 0 Then
-                        _parameters.RemoveRowsCalcMultVar = _extraFactors(1).Var.VarNo
-                        _parameters.RemoveRowsCalcMultVarFormat = _extraFactors(1).Var.Format
-                        _parameters.RemoveRowsCalcMultVarDataType = _extraFactors(1).Var.DataType
+                    If _removeMultVarCount > 0 Then
+                        _parameters.RemoveRowsCalcMultVar = _removeMultVarFactors(1).Var.VarNo
+                        _parameters.RemoveRowsCalcMultVarFormat = _removeMultVarFactors(1).Var.Format
+                        _parameters.RemoveRowsCalcMultVarDataType = _removeMultVarFactors(1).Var.DataType
                         _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcMultVar, _pageNumber)
                     End If
 
                 End With
 
                 _parameters.RemoveRowsCalcMultVal = _panelObjects(245).V(0)
-                _fileName = StringTable.ReadString(946769) & _extraFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcMultVal, _extraFactors(1))
+                _fileName = StringTable.ReadString(946769) & _removeMultVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcMultVal, _removeMultVarFactors(1))
             End If
         End If
 skiphere2:
@@ -365,24 +365,24 @@ skiphere2:
 
         With _parameters
             .LabelVar = SpecParser.ParseSingleIndex(0, _panelObjects(2).V(0))
-            _rowFactors = New Factors.FactorType(1) {}
-            ProcDataHelpers.InitializeFactors(_panelObjects(2).V(0), 0, 0, _nextIndex, _rowFactors)
+            _labelVarFactors = New Factors.FactorType(1) {}
+            ProcDataHelpers.InitializeFactors(_panelObjects(2).V(0), 0, 0, _labelVarCount, _labelVarFactors)
             _printCopies = 0
-            If _nextIndex > 0 Then
-                _parameters.LabelVar = _rowFactors(1).Var.VarNo
-                _parameters.LabelVarFormat = _rowFactors(1).Var.Format
+            If _labelVarCount > 0 Then
+                _parameters.LabelVar = _labelVarFactors(1).Var.VarNo
+                _parameters.LabelVarFormat = _labelVarFactors(1).Var.Format
                 _printCopies = ProcDataHelpers.FindLastFilledRow(_parameters.LabelVar, _pageNumber)
             End If
         End With
         With _parameters
             .PointLabelVar = SpecParser.ParseSingleIndex(0, _panelObjects(228).V(0))
-            _sliceFactors = New Factors.FactorType(1) {}
-            ProcDataHelpers.InitializeFactors(_panelObjects(228).V(0), 0, 0, _dpi, _sliceFactors)
+            _pointLabelVarFactors = New Factors.FactorType(1) {}
+            ProcDataHelpers.InitializeFactors(_panelObjects(228).V(0), 0, 0, _pointLabelVarCount, _pointLabelVarFactors)
             _pointLabelLastRow = 0
-            If _dpi > 0 Then
-                _parameters.PointLabelVar = _sliceFactors(1).Var.VarNo
-                _parameters.PointLabelVarFormat = _sliceFactors(1).Var.Format
-                _parameters.PointLabelVarDataType = _sliceFactors(1).Var.DataType
+            If _pointLabelVarCount > 0 Then
+                _parameters.PointLabelVar = _pointLabelVarFactors(1).Var.VarNo
+                _parameters.PointLabelVarFormat = _pointLabelVarFactors(1).Var.Format
+                _parameters.PointLabelVarDataType = _pointLabelVarFactors(1).Var.DataType
                 _pointLabelLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.PointLabelVar, _pageNumber)
             End If
 
@@ -416,7 +416,7 @@ skiphere2:
             _labelIndex = _parameters.NumVars + 1
             _retryCount = _labelIndex
             ReDim Preserve _allFactors(_labelIndex)
-            _allFactors(_labelIndex) = _rowFactors(1)
+            _allFactors(_labelIndex) = _labelVarFactors(1)
 
         Else
             _labelIndex = _parameters.NumVars
@@ -427,7 +427,7 @@ skiphere2:
             _labelIndex = _parameters.NumVars + 2
             _timeoutSeconds = _labelIndex
             ReDim Preserve _allFactors(_labelIndex)
-            _allFactors(_labelIndex) = _sliceFactors(1)
+            _allFactors(_labelIndex) = _pointLabelVarFactors(1)
         End If
         ReDim _categoryNames(_labelIndex)
         ReDim _categoryCodes(_labelIndex)
@@ -531,13 +531,13 @@ skiphere2:
             If _parameters.CalcRows.Method = 4 Then
                 With _parameters
                     .KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(221).V(0))
-                    _crossFactors = New Factors.FactorType(1) {}
-                    ProcDataHelpers.InitializeFactors(_panelObjects(221).V(0), 0, 0, _anchorX, _crossFactors)
+                    _keepOneVarFactors = New Factors.FactorType(1) {}
+                    ProcDataHelpers.InitializeFactors(_panelObjects(221).V(0), 0, 0, _keepOneVarCount, _keepOneVarFactors)
                     _keepOneLastRow = 0
-                    If _anchorX > 0 Then
-                        _parameters.KeepRowsCalcOneVar = _crossFactors(1).Var.VarNo
-                        _parameters.KeepRowsCalcOneVarFormat = _crossFactors(1).Var.Format
-                        _parameters.KeepRowsCalcOneVarDataType = _crossFactors(1).Var.DataType
+                    If _keepOneVarCount > 0 Then
+                        _parameters.KeepRowsCalcOneVar = _keepOneVarFactors(1).Var.VarNo
+                        _parameters.KeepRowsCalcOneVarFormat = _keepOneVarFactors(1).Var.Format
+                        _parameters.KeepRowsCalcOneVarDataType = _keepOneVarFactors(1).Var.DataType
                         _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcOneVar, _pageNumber)
                     End If
 
@@ -549,13 +549,13 @@ skiphere2:
 
                 With _parameters
                     .RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(223).V(0))
-                    _interactionFactors = New Factors.FactorType(1) {}
-                    ProcDataHelpers.InitializeFactors(_panelObjects(223).V(0), 0, 0, _anchorY, _interactionFactors)
+                    _removeOneVarFactors = New Factors.FactorType(1) {}
+                    ProcDataHelpers.InitializeFactors(_panelObjects(223).V(0), 0, 0, _removeOneVarCount, _removeOneVarFactors)
                     _removeOneLastRow = 0
-                    If _anchorY > 0 Then
-                        _parameters.RemoveRowsCalcOneVar = _interactionFactors(1).Var.VarNo
-                        _parameters.RemoveRowsCalcOneVarFormat = _interactionFactors(1).Var.Format
-                        _parameters.RemoveRowsCalcOneVarDataType = _interactionFactors(1).Var.DataType
+                    If _removeOneVarCount > 0 Then
+                        _parameters.RemoveRowsCalcOneVar = _removeOneVarFactors(1).Var.VarNo
+                        _parameters.RemoveRowsCalcOneVarFormat = _removeOneVarFactors(1).Var.Format
+                        _parameters.RemoveRowsCalcOneVarDataType = _removeOneVarFactors(1).Var.DataType
                         _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcOneVar, _pageNumber)
                     End If
 
@@ -576,10 +576,10 @@ skiphere2:
 
                     Case 4
                         _parameters.CalcRows.RowKeepMethod = 1
-                        _fileName = StringTable.ReadString(946769) & _crossFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcOneVal, _crossFactors(1))
+                        _fileName = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcOneVal, _keepOneVarFactors(1))
                     Case 5
                         _parameters.CalcRows.RowKeepMethod = 1
-                        _fileName = StringTable.ReadString(946769) & _interactionFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcOneVal, _interactionFactors(1))
+                        _fileName = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
                     Case Else
 
                 End Select
@@ -596,9 +596,9 @@ skiphere2:
                 Case 3
                     _fileName = StringTable.ReadString(1018302) & _panelObjects(164).V(0) & StringTable.ReadString(946911)
                 Case 4
-                    _fileName = StringTable.ReadString(946769) & _crossFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcOneVal, _crossFactors(1))
+                    _fileName = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcOneVal, _keepOneVarFactors(1))
                 Case 5
-                    _fileName = StringTable.ReadString(946769) & _interactionFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcOneVal, _interactionFactors(1))
+                    _fileName = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
             End Select
         Else
             _parameters.CalcRows.RowKeepMethod = _panelObjects(246).V(0)
@@ -606,13 +606,13 @@ skiphere2:
 
                 With _parameters
                     .StageVar = SpecParser.ParseSingleIndex(0, _panelObjects(227).V(0))
-                    _blockFactors = New Factors.FactorType(1) {}
-                    ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _scaleX, _blockFactors)
+                    _stageVarFactors = New Factors.FactorType(1) {}
+                    ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _stageVarCount, _stageVarFactors)
                     _stageLastRow = 0
-                    If _scaleX > 0 Then
-                        _parameters.StageVar = _blockFactors(1).Var.VarNo
-                        _parameters.StageVarFormat = _blockFactors(1).Var.Format
-                        _parameters.StageVarDataType = _blockFactors(1).Var.DataType
+                    If _stageVarCount > 0 Then
+                        _parameters.StageVar = _stageVarFactors(1).Var.VarNo
+                        _parameters.StageVarFormat = _stageVarFactors(1).Var.Format
+                        _parameters.StageVarDataType = _stageVarFactors(1).Var.DataType
                         _stageLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.StageVar, _pageNumber)
                     End If
 
@@ -627,32 +627,32 @@ skiphere2:
 
                 With _parameters
                     .KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(247).V(0))
-                    _fixedFactors = New Factors.FactorType(1) {}
-                    ProcDataHelpers.InitializeFactors(_panelObjects(247).V(0), 0, 0, _clipWidth, _fixedFactors)
+                    _keepMultVarFactors = New Factors.FactorType(1) {}
+                    ProcDataHelpers.InitializeFactors(_panelObjects(247).V(0), 0, 0, _keepMultVarCount, _keepMultVarFactors)
                     _keepMultLastRow = 0
-                    If _clipWidth > 0 Then
-                        _parameters.KeepRowsCalcMultVar = _fixedFactors(1).Var.VarNo
-                        _parameters.KeepRowsCalcMultVarFormat = _fixedFactors(1).Var.Format
-                        _parameters.KeepRowsCalcMultVarDataType = _fixedFactors(1).Var.DataType
+                    If _keepMultVarCount > 0 Then
+                        _parameters.KeepRowsCalcMultVar = _keepMultVarFactors(1).Var.VarNo
+                        _parameters.KeepRowsCalcMultVarFormat = _keepMultVarFactors(1).Var.Format
+                        _parameters.KeepRowsCalcMultVarDataType = _keepMultVarFactors(1).Var.DataType
                         _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcMultVar, _pageNumber)
 
                     End If
 
                 End With
                 _parameters.KeepRowsCalcMultVal = _panelObjects(248).V(0)
-                _fileName = StringTable.ReadString(946769) & _fixedFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcMultVal, _fixedFactors(1))
+                _fileName = StringTable.ReadString(946769) & _keepMultVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcMultVal, _keepMultVarFactors(1))
             End If
             If _parameters.CalcRows.RowKeepMethod = 2 Then
 
                 With _parameters
                     .RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(249).V(0))
-                    _extraFactors = New Factors.FactorType(1) {}
-                    ProcDataHelpers.InitializeFactors(_panelObjects(249).V(0), 0, 0, _clipHeight, _extraFactors)
+                    _removeMultVarFactors = New Factors.FactorType(1) {}
+                    ProcDataHelpers.InitializeFactors(_panelObjects(249).V(0), 0, 0, _removeMultVarCount, _removeMultVarFactors)
                     _removeMultLastRow = 0
-                    If _clipHeight > 0 Then
-                        _parameters.RemoveRowsCalcMultVar = _extraFactors(1).Var.VarNo
-                        _parameters.RemoveRowsCalcMultVarFormat = _extraFactors(1).Var.Format
-                        _parameters.RemoveRowsCalcMultVarDataType = _extraFactors(1).Var.DataType
+                    If _removeMultVarCount > 0 Then
+                        _parameters.RemoveRowsCalcMultVar = _removeMultVarFactors(1).Var.VarNo
+                        _parameters.RemoveRowsCalcMultVarFormat = _removeMultVarFactors(1).Var.Format
+                        _parameters.RemoveRowsCalcMultVarDataType = _removeMultVarFactors(1).Var.DataType
                         _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcMultVar, _pageNumber)
 
                     End If
@@ -660,7 +660,7 @@ skiphere2:
                 End With
 
                 _parameters.RemoveRowsCalcMultVal = _panelObjects(250).V(0)
-                _fileName = StringTable.ReadString(946769) & _extraFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcMultVal, _extraFactors(1))
+                _fileName = StringTable.ReadString(946769) & _removeMultVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcMultVal, _removeMultVarFactors(1))
             End If
         End If
 skiphere3:

@@ -218,7 +218,7 @@ Partial Friend NotInheritable Class ChartBuilder2
                         ' label falls back to the row number.
                         _reportTitle = CStr(CellTable(i, _parameters.SubgroupSize + 1))
                         If _reportTitle > "" Then
-                            _rowLabels(_parameters.obscount) = ProcDataHelpers.FormatValue(_reportTitle, _rowFactors(1))
+                            _rowLabels(_parameters.obscount) = ProcDataHelpers.FormatValue(_reportTitle, _labelVarFactors(1))
                         Else
                             _rowLabels(_parameters.obscount) = _
                              Format(i)
@@ -230,7 +230,7 @@ Partial Friend NotInheritable Class ChartBuilder2
                     If _parameters.PointLabelVar > 0 Then
                         _reportTitle = CStr(CellTable(i, _parameters.SubgroupSize + 2))
                         If _reportTitle > "" Then
-                            _columnLabels(_parameters.obscount) = ProcDataHelpers.FormatValue(_reportTitle, _sliceFactors(1))
+                            _columnLabels(_parameters.obscount) = ProcDataHelpers.FormatValue(_reportTitle, _pointLabelVarFactors(1))
                         Else
                             _columnLabels(_parameters.obscount) = ""
                         End If
@@ -432,7 +432,7 @@ Partial Friend NotInheritable Class ChartBuilder2
                             If _parameters.LabelVar > 0 Then
                                 _reportTitle = CStr(_dataRecords(_parameters.LabelVar))
                                 If _reportTitle > "" Then
-                                    _rowLabels(_parameters.obscount) = ProcDataHelpers.FormatValue(_reportTitle, _rowFactors(1))
+                                    _rowLabels(_parameters.obscount) = ProcDataHelpers.FormatValue(_reportTitle, _labelVarFactors(1))
                                 Else
                                     _rowLabels(_parameters.obscount) = _
                                      Format(CurrentRow)
@@ -444,7 +444,7 @@ Partial Friend NotInheritable Class ChartBuilder2
                             If _parameters.PointLabelVar > 0 Then
                                 _reportTitle = CStr(_dataRecords(_parameters.PointLabelVar))
                                 If _reportTitle > "" Then
-                                    _columnLabels(_parameters.obscount) = ProcDataHelpers.FormatValue(_reportTitle, _sliceFactors(1))
+                                    _columnLabels(_parameters.obscount) = ProcDataHelpers.FormatValue(_reportTitle, _pointLabelVarFactors(1))
                                 Else
                                     _columnLabels(_parameters.obscount) = ""
                                 End If

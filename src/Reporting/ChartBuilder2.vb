@@ -93,18 +93,18 @@ Namespace Reporting
 		Private _levelCount As Integer ' 18P
 		Private _lowerLimit As Double ' 18P
 		Private _upperLimit As Double ' 18P
-		Private _rowFactors() As Factors.FactorType ' 18P Panel Factors
-		Private _columnFactors() As Factors.FactorType ' 18P Lists Settings
-		Private _depthFactors() As Factors.FactorType ' 18P Lists Settings
-		Private _sliceFactors() As Factors.FactorType ' 18P Lists Settings
-		Private _blockFactors() As Factors.FactorType ' 18P Lists Settings
+		Private _labelVarFactors() As Factors.FactorType ' 18P Panel Factors
+		Private _respVarFactors() As Factors.FactorType ' 18P Lists Settings
+		Private _subgroupVarFactors() As Factors.FactorType ' 18P Lists Settings
+		Private _pointLabelVarFactors() As Factors.FactorType ' 18P Lists Settings
+		Private _stageVarFactors() As Factors.FactorType ' 18P Lists Settings
 		Private _nestedFactors() As Factors.FactorType ' 18P Lists Settings
-		Private _crossFactors() As Factors.FactorType ' 18P Lists Settings
-		Private _interactionFactors() As Factors.FactorType ' 18P Lists Settings
+		Private _keepOneVarFactors() As Factors.FactorType ' 18P Lists Settings
+		Private _removeOneVarFactors() As Factors.FactorType ' 18P Lists Settings
 		Private _covariateFactors() As Factors.FactorType ' 18P Lists Settings
 		Private _randomFactors() As Factors.FactorType ' 18P Lists Settings
-		Private _fixedFactors() As Factors.FactorType ' 18P Lists Settings
-		Private _extraFactors() As Factors.FactorType ' 18P Lists Settings
+		Private _keepMultVarFactors() As Factors.FactorType ' 18P Lists Settings
+		Private _removeMultVarFactors() As Factors.FactorType ' 18P Lists Settings
 		Private _weightFactors() As Factors.FactorType ' 18P Lists Settings
 		Private _blockingFactors() As Factors.FactorType ' 18P Lists Settings
 		Private _ratioValue As Double ' 18P
@@ -150,24 +150,24 @@ Namespace Reporting
 		Private _seriesValues() As Double
 		Private _currentIndex As Integer
 		Private LastSubgroupIndex As Integer
-		Private _nextIndex As Integer
+		Private _labelVarCount As Integer
 		Private _selectedIndex As Integer
 		Private _hoverIndex As Integer
 		Private _dragIndex As Integer
 		Private _dropIndex As Integer
 		Private _zoomLevel As Integer
 		Private _scrollOffset As Integer
-		Private _viewWidth As Integer
-		Private _viewHeight As Integer
-		Private _dpi As Integer
-		Private _scaleX As Integer
+		Private _respVarCount As Integer
+		Private _subgroupVarCount As Integer
+		Private _pointLabelVarCount As Integer
+		Private _stageVarCount As Integer
 		Private _scaleY As Integer
-		Private _anchorX As Integer
-		Private _anchorY As Integer
+		Private _keepOneVarCount As Integer
+		Private _removeOneVarCount As Integer
 		Private _offsetX As Integer
 		Private _offsetY As Integer
-		Private _clipWidth As Integer
-		Private _clipHeight As Integer
+		Private _keepMultVarCount As Integer
+		Private _removeMultVarCount As Integer
 		Private _layoutMode As Integer
 		Private _renderMode As Integer
 		Private IsValidSample As Boolean

@@ -73,31 +73,31 @@ Namespace Reporting
             ' subgroup variable (SubgroupType 0) or from a fixed subgroup size.
             If _chartParams.InputType = 0 Then      'List Columns or Text Files
                 _chartParams.RespVar = SpecParser.ParseSingleIndex(0, _panelObjects(208).V(0))
-                ReDim _secondaryFactors(1)
+                ReDim _respVarFactors(1)
 
-                ProcDataHelpers.InitializeFactors(_panelObjects(208).V(0), 0, 0, _rulerStartIndex, _secondaryFactors)
+                ProcDataHelpers.InitializeFactors(_panelObjects(208).V(0), 0, 0, _respVarCount, _respVarFactors)
                 _respLastRow = 0
                 ' The parsed index from 65 is kept only when InitializeFactors finds no factor.
                 ' Otherwise the factor's column number replaces it.
-                If _rulerStartIndex > 0 Then
-                    _chartParams.RespVar = _secondaryFactors(1).Var.VarNo
-                    _chartParams.RespVarFormat = _secondaryFactors(1).Var.Format
-                    _chartParams.RespVarDataType = _secondaryFactors(1).Var.DataType
+                If _respVarCount > 0 Then
+                    _chartParams.RespVar = _respVarFactors(1).Var.VarNo
+                    _chartParams.RespVarFormat = _respVarFactors(1).Var.Format
+                    _chartParams.RespVarDataType = _respVarFactors(1).Var.DataType
                     _respLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RespVar, _interactionCount)
-                    _modelFormula = _secondaryFactors(1).VarNameLabel
+                    _modelFormula = _respVarFactors(1).VarNameLabel
                 End If
 
                 _chartParams.SubgroupType = _panelObjects(225).V(0)
                 If _chartParams.SubgroupType = 0 Then
                     _chartParams.SubgroupVar = SpecParser.ParseSingleIndex(0, _panelObjects(209).V(0))
-                    ReDim _blockFactors(1)
+                    ReDim _subgroupVarFactors(1)
 
-                    ProcDataHelpers.InitializeFactors(_panelObjects(209).V(0), 0, 0, _sectionCount, _blockFactors)
+                    ProcDataHelpers.InitializeFactors(_panelObjects(209).V(0), 0, 0, _subgroupVarCount, _subgroupVarFactors)
                     _subgroupLastRow = 0
-                    If _sectionCount > 0 Then
-                        _chartParams.SubgroupVar = _blockFactors(1).Var.VarNo
-                        _chartParams.SubgroupVarFormat = _blockFactors(1).Var.Format
-                        _chartParams.SubgroupVarDataType = _blockFactors(1).Var.DataType
+                    If _subgroupVarCount > 0 Then
+                        _chartParams.SubgroupVar = _subgroupVarFactors(1).Var.VarNo
+                        _chartParams.SubgroupVarFormat = _subgroupVarFactors(1).Var.Format
+                        _chartParams.SubgroupVarDataType = _subgroupVarFactors(1).Var.DataType
                         _subgroupLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.SubgroupVar, _interactionCount)
                     End If
                 Else
@@ -113,14 +113,14 @@ Namespace Reporting
 
                 If _chartParams.CalcRows.Method = 4 Then     'set 1 subgroup
                     _chartParams.KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(217).V(0))
-                    ReDim _interactionFactors(1)
+                    ReDim _keepOneVarFactors(1)
 
-                    ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _panelIndex, _interactionFactors)
+                    ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _keepOneVarCount, _keepOneVarFactors)
                     _keepOneLastRow = 0
-                    If _panelIndex > 0 Then
-                        _chartParams.KeepRowsCalcOneVar = _interactionFactors(1).Var.VarNo
-                        _chartParams.KeepRowsCalcOneVarFormat = _interactionFactors(1).Var.Format
-                        _chartParams.KeepRowsCalcOneVarDataType = _interactionFactors(1).Var.DataType
+                    If _keepOneVarCount > 0 Then
+                        _chartParams.KeepRowsCalcOneVar = _keepOneVarFactors(1).Var.VarNo
+                        _chartParams.KeepRowsCalcOneVarFormat = _keepOneVarFactors(1).Var.Format
+                        _chartParams.KeepRowsCalcOneVarDataType = _keepOneVarFactors(1).Var.DataType
                         _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, _interactionCount)
                     End If
                     _chartParams.KeepRowsCalcOneVal = _panelObjects(218).V(0)
@@ -128,14 +128,14 @@ Namespace Reporting
 
                 If _chartParams.CalcRows.Method = 5 Then         'remove 1 subgroup
                     _chartParams.RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(219).V(0))
-                    ReDim _randomFactors(1)
+                    ReDim _removeOneVarFactors(1)
 
-                    ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _panelCount, _randomFactors)
+                    ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _removeOneVarCount, _removeOneVarFactors)
                     _removeOneLastRow = 0
-                    If _panelCount > 0 Then
-                        _chartParams.RemoveRowsCalcOneVar = _randomFactors(1).Var.VarNo
-                        _chartParams.RemoveRowsCalcOneVarFormat = _randomFactors(1).Var.Format
-                        _chartParams.RemoveRowsCalcOneVarDataType = _randomFactors(1).Var.DataType
+                    If _removeOneVarCount > 0 Then
+                        _chartParams.RemoveRowsCalcOneVar = _removeOneVarFactors(1).Var.VarNo
+                        _chartParams.RemoveRowsCalcOneVarFormat = _removeOneVarFactors(1).Var.Format
+                        _chartParams.RemoveRowsCalcOneVarDataType = _removeOneVarFactors(1).Var.DataType
                         _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, _interactionCount)
                     End If
                     _chartParams.RemoveRowsCalcOneVal = _panelObjects(220).V(0)
@@ -148,10 +148,10 @@ Namespace Reporting
                         Case 0, 1, 2, 3
                         Case 4  'single
                             _chartParams.CalcRows.RowKeepMethod = 1
-                            _outputFileName = StringTable.ReadString(946769) & _interactionFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, _interactionFactors(1))
+                            _outputFileName = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, _keepOneVarFactors(1))
                         Case 5   'remove single
                             _chartParams.CalcRows.RowKeepMethod = 1
-                            _outputFileName = StringTable.ReadString(946769) & _randomFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, _randomFactors(1))
+                            _outputFileName = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
                     End Select
                 Else        'non batch
                     Select Case _chartParams.CalcRows.Method
@@ -164,9 +164,9 @@ Namespace Reporting
                         Case 3  'Use first n rows
                             _outputFileName = StringTable.ReadString(1018302) & _panelObjects(163).V(0) & StringTable.ReadString(946911)
                         Case 4  'single
-                            _outputFileName = StringTable.ReadString(946769) & _interactionFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, _interactionFactors(1))
+                            _outputFileName = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, _keepOneVarFactors(1))
                         Case 5   'remove single
-                            _outputFileName = StringTable.ReadString(946769) & _randomFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, _randomFactors(1))
+                            _outputFileName = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
                     End Select
                 End If
             Else      'multiple stages
@@ -175,14 +175,14 @@ Namespace Reporting
 
                 If _chartParams.StagesSpecType = 0 Then                'using a variable
                     _chartParams.StageVar = SpecParser.ParseSingleIndex(0, _panelObjects(227).V(0))
-                    ReDim _columnFactors(1)
+                    ReDim _stageVarFactors(1)
 
-                    ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _panelRows, _columnFactors)
+                    ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _stageVarCount, _stageVarFactors)
                     _stageLastRow = 0
-                    If _panelRows > 0 Then
-                        _chartParams.StageVar = _columnFactors(1).Var.VarNo
-                        _chartParams.StageVarFormat = _columnFactors(1).Var.Format
-                        _chartParams.StageVarDataType = _columnFactors(1).Var.DataType
+                    If _stageVarCount > 0 Then
+                        _chartParams.StageVar = _stageVarFactors(1).Var.VarNo
+                        _chartParams.StageVarFormat = _stageVarFactors(1).Var.Format
+                        _chartParams.StageVarDataType = _stageVarFactors(1).Var.DataType
                         _stageLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, _interactionCount)
                     End If
 
@@ -199,37 +199,37 @@ Namespace Reporting
                 ' So the last assignment decides the title text.
                 If _chartParams.CalcRows.RowKeepMethod = 1 Then       'keep based on variable
                     _chartParams.KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(242).V(0))
-                    ReDim _responseFactors(1)
+                    ReDim _keepMultVarFactors(1)
 
-                    ProcDataHelpers.InitializeFactors(_panelObjects(242).V(0), 0, 0, _labelIndex, _responseFactors)
+                    ProcDataHelpers.InitializeFactors(_panelObjects(242).V(0), 0, 0, _keepMultVarCount, _keepMultVarFactors)
                     _keepMultLastRow = 0
-                    If _labelIndex > 0 Then
-                        _chartParams.KeepRowsCalcMultVar = _responseFactors(1).Var.VarNo
-                        _chartParams.KeepRowsCalcMultVarFormat = _responseFactors(1).Var.Format
-                        _chartParams.KeepRowsCalcMultVarDataType = _responseFactors(1).Var.DataType
+                    If _keepMultVarCount > 0 Then
+                        _chartParams.KeepRowsCalcMultVar = _keepMultVarFactors(1).Var.VarNo
+                        _chartParams.KeepRowsCalcMultVarFormat = _keepMultVarFactors(1).Var.Format
+                        _chartParams.KeepRowsCalcMultVarDataType = _keepMultVarFactors(1).Var.DataType
                         _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, _interactionCount)
                     End If
                     _chartParams.KeepRowsCalcMultVal = _panelObjects(243).V(0)
 
-                    _outputFileName = StringTable.ReadString(946769) & _responseFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcMultVal, _responseFactors(1))
+                    _outputFileName = StringTable.ReadString(946769) & _keepMultVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcMultVal, _keepMultVarFactors(1))
 
                 End If
                 If _chartParams.CalcRows.RowKeepMethod = 2 Then       'remove based on variable
                     _chartParams.RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(244).V(0))
-                    ReDim _signalFactors(1)
+                    ReDim _removeMultVarFactors(1)
 
-                    ProcDataHelpers.InitializeFactors(_panelObjects(244).V(0), 0, 0, _labelCount, _signalFactors)
+                    ProcDataHelpers.InitializeFactors(_panelObjects(244).V(0), 0, 0, _removeMultVarCount, _removeMultVarFactors)
                     _removeMultLastRow = 0
-                    If _labelCount > 0 Then
-                        _chartParams.RemoveRowsCalcMultVar = _signalFactors(1).Var.VarNo
-                        _chartParams.RemoveRowsCalcMultVarFormat = _signalFactors(1).Var.Format
-                        _chartParams.RemoveRowsCalcMultVarDataType = _signalFactors(1).Var.DataType
+                    If _removeMultVarCount > 0 Then
+                        _chartParams.RemoveRowsCalcMultVar = _removeMultVarFactors(1).Var.VarNo
+                        _chartParams.RemoveRowsCalcMultVarFormat = _removeMultVarFactors(1).Var.Format
+                        _chartParams.RemoveRowsCalcMultVarDataType = _removeMultVarFactors(1).Var.DataType
                         _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, _interactionCount)
                     End If
 
                     _chartParams.RemoveRowsCalcMultVal = _panelObjects(245).V(0)
 
-                    _outputFileName = StringTable.ReadString(946769) & _signalFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcMultVal, _signalFactors(1))
+                    _outputFileName = StringTable.ReadString(946769) & _removeMultVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcMultVal, _removeMultVarFactors(1))
 
                 End If
 
@@ -345,25 +345,25 @@ Namespace Reporting
             _interactionCount = ProcDataHelpers.GetNonEmptyRowCount()
 
             _chartParams.LabelVar = SpecParser.ParseSingleIndex(0, _panelObjects(2).V(0))
-            ReDim _primaryFactors(1)
+            ReDim _labelVarFactors(1)
 
-            ProcDataHelpers.InitializeFactors(_panelObjects(2).V(0), 0, 0, _stepIndex, _primaryFactors)
+            ProcDataHelpers.InitializeFactors(_panelObjects(2).V(0), 0, 0, _labelVarCount, _labelVarFactors)
             _printWidth = 0
-            If _stepIndex > 0 Then
-                _chartParams.LabelVar = _primaryFactors(1).Var.VarNo
-                _chartParams.LabelVarFormat = _primaryFactors(1).Var.Format
+            If _labelVarCount > 0 Then
+                _chartParams.LabelVar = _labelVarFactors(1).Var.VarNo
+                _chartParams.LabelVarFormat = _labelVarFactors(1).Var.Format
                 _printWidth = ProcDataHelpers.FindLastFilledRow(_chartParams.LabelVar, _interactionCount)
             End If
 
             _chartParams.PointLabelVar = SpecParser.ParseSingleIndex(0, _panelObjects(228).V(0))
-            ReDim _rowFactors(1)
+            ReDim _pointLabelVarFactors(1)
 
-            ProcDataHelpers.InitializeFactors(_panelObjects(228).V(0), 0, 0, _sectionIndex, _rowFactors)
+            ProcDataHelpers.InitializeFactors(_panelObjects(228).V(0), 0, 0, _pointLabelVarCount, _pointLabelVarFactors)
             _pointLabelLastRow = 0
-            If _sectionIndex > 0 Then
-                _chartParams.PointLabelVar = _rowFactors(1).Var.VarNo
-                _chartParams.PointLabelVarFormat = _rowFactors(1).Var.Format
-                _chartParams.PointLabelVarDataType = _rowFactors(1).Var.DataType
+            If _pointLabelVarCount > 0 Then
+                _chartParams.PointLabelVar = _pointLabelVarFactors(1).Var.VarNo
+                _chartParams.PointLabelVarFormat = _pointLabelVarFactors(1).Var.Format
+                _chartParams.PointLabelVarDataType = _pointLabelVarFactors(1).Var.DataType
                 _pointLabelLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.PointLabelVar, _interactionCount)
             End If
 
@@ -395,7 +395,7 @@ Namespace Reporting
                 _cellIndex = _chartParams.NumVars + 1
                 _exportCount = _cellIndex
                 ReDim Preserve _thresholdFactors(_cellIndex)
-                _thresholdFactors(_cellIndex) = _primaryFactors(1)
+                _thresholdFactors(_cellIndex) = _labelVarFactors(1)
             Else
                 ' _cellIndex ends as the highest column index in use. It sizes the heading and
                 ' value arrays and bounds the loop at 369.
@@ -406,7 +406,7 @@ Namespace Reporting
                 _cellIndex = _chartParams.NumVars + 2
                 _exportIndex = _cellIndex
                 ReDim Preserve _thresholdFactors(_cellIndex)
-                _thresholdFactors(_cellIndex) = _rowFactors(1)
+                _thresholdFactors(_cellIndex) = _pointLabelVarFactors(1)
             End If
 
             ReDim _labelValues(_cellIndex), _termLabels(_cellIndex)
@@ -529,14 +529,14 @@ Namespace Reporting
 
                 If _chartParams.CalcRows.Method = 4 Then     'set 1 subgroup
                     _chartParams.KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(221).V(0))
-                    ReDim _interactionFactors(1)
+                    ReDim _keepOneVarFactors(1)
 
-                    ProcDataHelpers.InitializeFactors(_panelObjects(221).V(0), 0, 0, _panelIndex, _interactionFactors)
+                    ProcDataHelpers.InitializeFactors(_panelObjects(221).V(0), 0, 0, _keepOneVarCount, _keepOneVarFactors)
                     _keepOneLastRow = 0
-                    If _panelIndex > 0 Then
-                        _chartParams.KeepRowsCalcOneVar = _interactionFactors(1).Var.VarNo
-                        _chartParams.KeepRowsCalcOneVarFormat = _interactionFactors(1).Var.Format
-                        _chartParams.KeepRowsCalcOneVarDataType = _interactionFactors(1).Var.DataType
+                    If _keepOneVarCount > 0 Then
+                        _chartParams.KeepRowsCalcOneVar = _keepOneVarFactors(1).Var.VarNo
+                        _chartParams.KeepRowsCalcOneVarFormat = _keepOneVarFactors(1).Var.Format
+                        _chartParams.KeepRowsCalcOneVarDataType = _keepOneVarFactors(1).Var.DataType
                         _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, _interactionCount)
                     End If
                     _chartParams.KeepRowsCalcOneVal = _panelObjects(222).V(0)
@@ -544,14 +544,14 @@ Namespace Reporting
 
                 If _chartParams.CalcRows.Method = 5 Then         'remove 1 subgroup
                     _chartParams.RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(223).V(0))
-                    ReDim _randomFactors(1)
+                    ReDim _removeOneVarFactors(1)
 
-                    ProcDataHelpers.InitializeFactors(_panelObjects(223).V(0), 0, 0, _panelCount, _randomFactors)
+                    ProcDataHelpers.InitializeFactors(_panelObjects(223).V(0), 0, 0, _removeOneVarCount, _removeOneVarFactors)
                     _removeOneLastRow = 0
-                    If _panelCount > 0 Then
-                        _chartParams.RemoveRowsCalcOneVar = _randomFactors(1).Var.VarNo
-                        _chartParams.RemoveRowsCalcOneVarFormat = _randomFactors(1).Var.Format
-                        _chartParams.RemoveRowsCalcOneVarDataType = _randomFactors(1).Var.DataType
+                    If _removeOneVarCount > 0 Then
+                        _chartParams.RemoveRowsCalcOneVar = _removeOneVarFactors(1).Var.VarNo
+                        _chartParams.RemoveRowsCalcOneVarFormat = _removeOneVarFactors(1).Var.Format
+                        _chartParams.RemoveRowsCalcOneVarDataType = _removeOneVarFactors(1).Var.DataType
                         _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, _interactionCount)
                     End If
                     _chartParams.RemoveRowsCalcOneVal = _panelObjects(224).V(0)
@@ -562,10 +562,10 @@ Namespace Reporting
                         Case 0, 1, 2, 3
                         Case 4  'single
                             _chartParams.CalcRows.RowKeepMethod = 1
-                            _outputFileName = StringTable.ReadString(946769) & _interactionFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, _interactionFactors(1))
+                            _outputFileName = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, _keepOneVarFactors(1))
                         Case 5   'remove single
                             _chartParams.CalcRows.RowKeepMethod = 1
-                            _outputFileName = StringTable.ReadString(946769) & _randomFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, _randomFactors(1))
+                            _outputFileName = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
                     End Select
                 Else        'non batch
                     Select Case _chartParams.CalcRows.Method
@@ -578,9 +578,9 @@ Namespace Reporting
                         Case 3  'Use first n rows
                             _outputFileName = StringTable.ReadString(1018302) & _panelObjects(164).V(0) & StringTable.ReadString(946911)
                         Case 4  'single
-                            _outputFileName = StringTable.ReadString(946769) & _interactionFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, _interactionFactors(1))
+                            _outputFileName = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, _keepOneVarFactors(1))
                         Case 5   'remove single
-                            _outputFileName = StringTable.ReadString(946769) & _randomFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, _randomFactors(1))
+                            _outputFileName = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
                     End Select
                 End If
             Else      'multiple stages
@@ -589,14 +589,14 @@ Namespace Reporting
 
                 If _chartParams.StagesSpecType = 0 Then                'using a variable
                     _chartParams.StageVar = SpecParser.ParseSingleIndex(0, _panelObjects(227).V(0))
-                    ReDim _columnFactors(1)
+                    ReDim _stageVarFactors(1)
 
-                    ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _panelRows, _columnFactors)
+                    ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _stageVarCount, _stageVarFactors)
                     _stageLastRow = 0
-                    If _panelRows > 0 Then
-                        _chartParams.StageVar = _columnFactors(1).Var.VarNo
-                        _chartParams.StageVarFormat = _columnFactors(1).Var.Format
-                        _chartParams.StageVarDataType = _columnFactors(1).Var.DataType
+                    If _stageVarCount > 0 Then
+                        _chartParams.StageVar = _stageVarFactors(1).Var.VarNo
+                        _chartParams.StageVarFormat = _stageVarFactors(1).Var.Format
+                        _chartParams.StageVarDataType = _stageVarFactors(1).Var.DataType
                         _stageLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, _interactionCount)
                     End If
 
@@ -609,37 +609,37 @@ Namespace Reporting
 
                 If _chartParams.CalcRows.RowKeepMethod = 1 Then       'keep based on variable
                     _chartParams.KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(247).V(0))
-                    ReDim _responseFactors(1)
+                    ReDim _keepMultVarFactors(1)
 
-                    ProcDataHelpers.InitializeFactors(_panelObjects(247).V(0), 0, 0, _labelIndex, _responseFactors)
+                    ProcDataHelpers.InitializeFactors(_panelObjects(247).V(0), 0, 0, _keepMultVarCount, _keepMultVarFactors)
                     _keepMultLastRow = 0
-                    If _labelIndex > 0 Then
-                        _chartParams.KeepRowsCalcMultVar = _responseFactors(1).Var.VarNo
-                        _chartParams.KeepRowsCalcMultVarFormat = _responseFactors(1).Var.Format
-                        _chartParams.KeepRowsCalcMultVarDataType = _responseFactors(1).Var.DataType
+                    If _keepMultVarCount > 0 Then
+                        _chartParams.KeepRowsCalcMultVar = _keepMultVarFactors(1).Var.VarNo
+                        _chartParams.KeepRowsCalcMultVarFormat = _keepMultVarFactors(1).Var.Format
+                        _chartParams.KeepRowsCalcMultVarDataType = _keepMultVarFactors(1).Var.DataType
                         _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, _interactionCount)
                     End If
                     _chartParams.KeepRowsCalcMultVal = _panelObjects(248).V(0)
 
-                    _outputFileName = StringTable.ReadString(946769) & _responseFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcMultVal, _responseFactors(1))
+                    _outputFileName = StringTable.ReadString(946769) & _keepMultVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcMultVal, _keepMultVarFactors(1))
 
                 End If
                 If _chartParams.CalcRows.RowKeepMethod = 2 Then       'remove based on variable
                     _chartParams.RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(249).V(0))
-                    ReDim _signalFactors(1)
+                    ReDim _removeMultVarFactors(1)
 
-                    ProcDataHelpers.InitializeFactors(_panelObjects(249).V(0), 0, 0, _labelCount, _signalFactors)
+                    ProcDataHelpers.InitializeFactors(_panelObjects(249).V(0), 0, 0, _removeMultVarCount, _removeMultVarFactors)
                     _removeMultLastRow = 0
-                    If _labelCount > 0 Then
-                        _chartParams.RemoveRowsCalcMultVar = _signalFactors(1).Var.VarNo
-                        _chartParams.RemoveRowsCalcMultVarFormat = _signalFactors(1).Var.Format
-                        _chartParams.RemoveRowsCalcMultVarDataType = _signalFactors(1).Var.DataType
+                    If _removeMultVarCount > 0 Then
+                        _chartParams.RemoveRowsCalcMultVar = _removeMultVarFactors(1).Var.VarNo
+                        _chartParams.RemoveRowsCalcMultVarFormat = _removeMultVarFactors(1).Var.Format
+                        _chartParams.RemoveRowsCalcMultVarDataType = _removeMultVarFactors(1).Var.DataType
                         _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, _interactionCount)
                     End If
 
                     _chartParams.RemoveRowsCalcMultVal = _panelObjects(250).V(0)
 
-                    _outputFileName = StringTable.ReadString(946769) & _signalFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcMultVal, _signalFactors(1))
+                    _outputFileName = StringTable.ReadString(946769) & _removeMultVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcMultVal, _removeMultVarFactors(1))
 
                 End If
 

@@ -198,7 +198,7 @@ Partial Friend NotInheritable Class ChartCalculator2
                             ' column label two past.
                             _limitSuffix = CStr(_cellValues(i, .SubgroupSize + 1))
                             If _limitSuffix > "" Then
-                                _labels2(.obscount) = ProcDataHelpers.FormatValue(_limitSuffix, _primaryFactors(1))
+                                _labels2(.obscount) = ProcDataHelpers.FormatValue(_limitSuffix, _labelVarFactors(1))
                             Else
                                 _labels2(.obscount) = Format(i)
                             End If
@@ -209,7 +209,7 @@ Partial Friend NotInheritable Class ChartCalculator2
                         If .PointLabelVar > 0 Then
                             _limitSuffix = CStr(_cellValues(i, .SubgroupSize + 2))
                             If _limitSuffix > "" Then
-                                _columnLabels(.obscount) = ProcDataHelpers.FormatValue(_limitSuffix, _rowFactors(1))
+                                _columnLabels(.obscount) = ProcDataHelpers.FormatValue(_limitSuffix, _pointLabelVarFactors(1))
                             Else
                                 _columnLabels(.obscount) = ""
                             End If
@@ -397,7 +397,7 @@ Partial Friend NotInheritable Class ChartCalculator2
                                 If .LabelVar > 0 Then
                                     _limitSuffix = CStr(_rawObjects(.LabelVar))
                                     If _limitSuffix > "" Then
-                                        _labels2(.obscount) = ProcDataHelpers.FormatValue(_limitSuffix, _primaryFactors(1))
+                                        _labels2(.obscount) = ProcDataHelpers.FormatValue(_limitSuffix, _labelVarFactors(1))
                                     Else
                                         _labels2(.obscount) = Format(_resultCount)
                                     End If
@@ -408,7 +408,7 @@ Partial Friend NotInheritable Class ChartCalculator2
                                 If .PointLabelVar > 0 Then
                                     _limitSuffix = CStr(_rawObjects(.PointLabelVar))
                                     If _limitSuffix > "" Then
-                                        _columnLabels(.obscount) = ProcDataHelpers.FormatValue(_limitSuffix, _rowFactors(1))
+                                        _columnLabels(.obscount) = ProcDataHelpers.FormatValue(_limitSuffix, _pointLabelVarFactors(1))
                                     Else
                                         _columnLabels(.obscount) = ""
                                     End If

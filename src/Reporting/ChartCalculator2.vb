@@ -85,18 +85,18 @@ Partial Friend NotInheritable Class ChartCalculator2
     Dim _maxGroupIndex As Integer
     Dim _gridSpacing As Double
     Dim _gridOffset As Double
-    Dim _primaryFactors() As FactorType
-    Dim _secondaryFactors() As FactorType
-    Dim _blockFactors() As FactorType
-    Dim _rowFactors() As FactorType
-    Dim _columnFactors() As FactorType
+    Dim _labelVarFactors() As FactorType
+    Dim _respVarFactors() As FactorType
+    Dim _subgroupVarFactors() As FactorType
+    Dim _pointLabelVarFactors() As FactorType
+    Dim _stageVarFactors() As FactorType
     Dim _nestedFactors() As FactorType
-    Dim _interactionFactors() As FactorType
-    Dim _randomFactors() As FactorType
+    Dim _keepOneVarFactors() As FactorType
+    Dim _removeOneVarFactors() As FactorType
     Dim _fixedFactors() As FactorType
     Dim _covariateFactors() As FactorType
-    Dim _responseFactors() As FactorType
-    Dim _signalFactors() As FactorType
+    Dim _keepMultVarFactors() As FactorType
+    Dim _removeMultVarFactors() As FactorType
 
     Dim _noiseFactors() As FactorType
     Dim _allFactors() As FactorType
@@ -145,24 +145,24 @@ Partial Friend NotInheritable Class ChartCalculator2
 
     Dim _minSampleSize As Integer '2 sided dialogs on row by row table deletions, H, then F
     Dim _maxSampleSize As Integer
-    Dim _stepIndex As Integer
+    Dim _labelVarCount As Integer
     Dim _stepCount As Integer
     Dim _decimalDigits As Integer
     Dim _precision As Integer
     Dim _sigmaLevels As Integer
     Dim _sigmaMultiplier As Integer
     Dim _rulerTickCount As Integer
-    Dim _rulerStartIndex As Integer
-    Dim _sectionCount As Integer
-    Dim _sectionIndex As Integer
-    Dim _panelRows As Integer
+    Dim _respVarCount As Integer
+    Dim _subgroupVarCount As Integer
+    Dim _pointLabelVarCount As Integer
+    Dim _stageVarCount As Integer
     Dim _panelColumns As Integer
-    Dim _panelIndex As Integer
-    Dim _panelCount As Integer
+    Dim _keepOneVarCount As Integer
+    Dim _removeOneVarCount As Integer
     Dim _axisTickCount As Integer
     Dim _axisIndex As Integer
-    Dim _labelIndex As Integer
-    Dim _labelCount As Integer
+    Dim _keepMultVarCount As Integer
+    Dim _removeMultVarCount As Integer
     Dim _fontHeight As Integer
     Dim _colorIndex As Integer
     Dim _isSorted As Boolean

@@ -200,7 +200,7 @@ Namespace Reporting
 
                                 _fileName = CStr(_legacyObjects(_xbarParameters.PointLabelVar))
                                 If _fileName > "" Then
-                                    _rowHeaders(_xbarParameters.obscount) = ProcDataHelpers.FormatValue(_fileName, _factorsL(1))
+                                    _rowHeaders(_xbarParameters.obscount) = ProcDataHelpers.FormatValue(_fileName, _pointLabelVarFactors(1))
                                 Else
                                     _rowHeaders(_xbarParameters.obscount) = ""
                                 End If

@@ -55,18 +55,18 @@ Namespace Reporting
       If _xbarParameters.StageType = 0 Then
         If _xbarParameters.CalcRows.Method = 4 Then
           _xbarParameters.KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(217).V(0))
-          ReDim _factorsC(1)
+          ReDim _keepOneVarFactors(1)
 
-          ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _pageNumber, _factorsC)
+          ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _keepOneVarCount, _keepOneVarFactors)
 
           _keepOneLastRow = 0
 
           ' Format and data type are taken only when a variable was found; otherwise the index
           ' parsed above stays and _keepOneLastRow stays 0.
-          If _pageNumber > 0 Then
-            _xbarParameters.KeepRowsCalcOneVar = _factorsC(1).Var.VarNo
-            _xbarParameters.KeepRowsCalcOneVarFormat = _factorsC(1).Var.Format
-            _xbarParameters.KeepRowsCalcOneVarDataType = _factorsC(1).Var.DataType
+          If _keepOneVarCount > 0 Then
+            _xbarParameters.KeepRowsCalcOneVar = _keepOneVarFactors(1).Var.VarNo
+            _xbarParameters.KeepRowsCalcOneVarFormat = _keepOneVarFactors(1).Var.Format
+            _xbarParameters.KeepRowsCalcOneVarDataType = _keepOneVarFactors(1).Var.DataType
 
             _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParameters.KeepRowsCalcOneVar, _visibleCount)
           End If
@@ -75,16 +75,16 @@ Namespace Reporting
 
         If _xbarParameters.CalcRows.Method = 5 Then
           _xbarParameters.RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(219).V(0))
-          ReDim _factorsD(1)
+          ReDim _removeOneVarFactors(1)
           'First find the number of vars in the object.
-          ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _pageCountTotal, _factorsD)
+          ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _removeOneVarCount, _removeOneVarFactors)
 
           _removeOneLastRow = 0
 
-          If _pageCountTotal > 0 Then
-            _xbarParameters.RemoveRowsCalcOneVar = _factorsD(1).Var.VarNo
-            _xbarParameters.RemoveRowsCalcOneVarFormat = _factorsD(1).Var.Format
-            _xbarParameters.RemoveRowsCalcOneVarDataType = _factorsD(1).Var.DataType
+          If _removeOneVarCount > 0 Then
+            _xbarParameters.RemoveRowsCalcOneVar = _removeOneVarFactors(1).Var.VarNo
+            _xbarParameters.RemoveRowsCalcOneVarFormat = _removeOneVarFactors(1).Var.Format
+            _xbarParameters.RemoveRowsCalcOneVarDataType = _removeOneVarFactors(1).Var.DataType
 
             _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParameters.RemoveRowsCalcOneVar, _visibleCount)
           End If
@@ -99,14 +99,14 @@ Namespace Reporting
           Case 4
             _xbarParameters.CalcRows.RowKeepMethod = 1
             _outputPath = StringTable.ReadString(946769) & _
-              _factorsC(1).VarNameLabel & StringTable.ReadString(946784) & _
-              ProcDataHelpers.FormatValue(_xbarParameters.KeepRowsCalcOneVal, _factorsC(1))
+              _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & _
+              ProcDataHelpers.FormatValue(_xbarParameters.KeepRowsCalcOneVal, _keepOneVarFactors(1))
 
           Case 5
             _xbarParameters.CalcRows.RowKeepMethod = 1
             _outputPath = StringTable.ReadString(946769) & _
-              _factorsD(1).VarNameLabel & StringTable.ReadString(946801) & _
-              ProcDataHelpers.FormatValue(_xbarParameters.RemoveRowsCalcOneVal, _factorsD(1))
+              _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & _
+              ProcDataHelpers.FormatValue(_xbarParameters.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
 
         End Select
 
@@ -116,16 +116,16 @@ Namespace Reporting
         If _xbarParameters.StagesSpecType = 0 Then
           ' auto
           _xbarParameters.StageVar = SpecParser.ParseSingleIndex(0, _panelObjects(227).V(0))
-          ReDim _factorsK(1)
+          ReDim _stageVarFactors(1)
 
-          ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _tableRows, _factorsK)
+          ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _stageVarCount, _stageVarFactors)
 
           _stageLastRow = 0
 
-          If _tableRows > 0 Then
-            _xbarParameters.StageVar = _factorsK(1).Var.VarNo
-            _xbarParameters.StageVarFormat = _factorsK(1).Var.Format
-            _xbarParameters.StageVarDataType = _factorsK(1).Var.DataType
+          If _stageVarCount > 0 Then
+            _xbarParameters.StageVar = _stageVarFactors(1).Var.VarNo
+            _xbarParameters.StageVarFormat = _stageVarFactors(1).Var.Format
+            _xbarParameters.StageVarDataType = _stageVarFactors(1).Var.DataType
 
             _stageLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParameters.StageVar, _visibleCount)
           End If
@@ -142,16 +142,16 @@ Namespace Reporting
 
         If _xbarParameters.CalcRows.RowKeepMethod = 1 Then
           _xbarParameters.KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(242).V(0))
-          ReDim _factorsG(1)
+          ReDim _keepMultVarFactors(1)
 
-          ProcDataHelpers.InitializeFactors(_panelObjects(242).V(0), 0, 0, _filterMode, _factorsG)
+          ProcDataHelpers.InitializeFactors(_panelObjects(242).V(0), 0, 0, _keepMultVarCount, _keepMultVarFactors)
 
           _keepMultLastRow = 0
 
-          If _filterMode > 0 Then
-            _xbarParameters.KeepRowsCalcMultVar = _factorsG(1).Var.VarNo
-            _xbarParameters.KeepRowsCalcMultVarFormat = _factorsG(1).Var.Format
-            _xbarParameters.KeepRowsCalcMultVarDataType = _factorsG(1).Var.DataType
+          If _keepMultVarCount > 0 Then
+            _xbarParameters.KeepRowsCalcMultVar = _keepMultVarFactors(1).Var.VarNo
+            _xbarParameters.KeepRowsCalcMultVarFormat = _keepMultVarFactors(1).Var.Format
+            _xbarParameters.KeepRowsCalcMultVarDataType = _keepMultVarFactors(1).Var.DataType
 
             _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParameters.KeepRowsCalcMultVar, _visibleCount)
           End If
@@ -159,22 +159,22 @@ Namespace Reporting
           _xbarParameters.KeepRowsCalcMultVal = CStr(_panelObjects(243).V(0))
 
           _outputPath = StringTable.ReadString(946769) & _
-            _factorsG(1).VarNameLabel & StringTable.ReadString(946784) & _
-            ProcDataHelpers.FormatValue(_xbarParameters.KeepRowsCalcMultVal, _factorsG(1))
+            _keepMultVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & _
+            ProcDataHelpers.FormatValue(_xbarParameters.KeepRowsCalcMultVal, _keepMultVarFactors(1))
         End If
 
         If _xbarParameters.CalcRows.RowKeepMethod = 2 Then
           _xbarParameters.RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(244).V(0))
-          ReDim _factorsH(1)
+          ReDim _removeMultVarFactors(1)
 
-          ProcDataHelpers.InitializeFactors(_panelObjects(244).V(0), 0, 0, _filterCount, _factorsH)
+          ProcDataHelpers.InitializeFactors(_panelObjects(244).V(0), 0, 0, _removeMultVarCount, _removeMultVarFactors)
 
           _removeMultLastRow = 0
 
-          If _filterCount > 0 Then
-            _xbarParameters.RemoveRowsCalcMultVar = _factorsH(1).Var.VarNo
-            _xbarParameters.RemoveRowsCalcMultVarFormat = _factorsH(1).Var.Format
-            _xbarParameters.RemoveRowsCalcMultVarDataType = _factorsH(1).Var.DataType
+          If _removeMultVarCount > 0 Then
+            _xbarParameters.RemoveRowsCalcMultVar = _removeMultVarFactors(1).Var.VarNo
+            _xbarParameters.RemoveRowsCalcMultVarFormat = _removeMultVarFactors(1).Var.Format
+            _xbarParameters.RemoveRowsCalcMultVarDataType = _removeMultVarFactors(1).Var.DataType
 
             _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParameters.RemoveRowsCalcMultVar, _visibleCount)
           End If
@@ -182,8 +182,8 @@ Namespace Reporting
           _xbarParameters.RemoveRowsCalcMultVal = CStr(_panelObjects(245).V(0))
 
           _outputPath = StringTable.ReadString(946769) & _
-            _factorsH(1).VarNameLabel & StringTable.ReadString(946801) & _
-            ProcDataHelpers.FormatValue(_xbarParameters.RemoveRowsCalcMultVal, _factorsH(1))
+            _removeMultVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & _
+            ProcDataHelpers.FormatValue(_xbarParameters.RemoveRowsCalcMultVal, _removeMultVarFactors(1))
         End If
       End If
 
@@ -316,9 +316,9 @@ Namespace Reporting
       End If
 
       'Variables for labels.
-      ProcDataHelpers.InitializeFactors(_panelObjects(3).V(0), 0, 0, _startRow, _factorsB)
+      ProcDataHelpers.InitializeFactors(_panelObjects(3).V(0), 0, 0, _labelVarCount, _factorsB)
 
-      If _startRow > 0 Then
+      If _labelVarCount > 0 Then
 
         _xbarParameters.LabelVar = _factorsB(1).Var.VarNo
         _xbarParameters.LabelVarFormat = _factorsB(1).Var.Format
@@ -331,16 +331,16 @@ Namespace Reporting
 
       'Point Labels
       _xbarParameters.PointLabelVar = SpecParser.ParseSingleIndex(0, _panelObjects(228).V(0))
-      ReDim _factorsL(1)
+      ReDim _pointLabelVarFactors(1)
 
-      ProcDataHelpers.InitializeFactors(_panelObjects(228).V(0), 0, 0, _pointIndex, _factorsL)
+      ProcDataHelpers.InitializeFactors(_panelObjects(228).V(0), 0, 0, _pointLabelVarCount, _pointLabelVarFactors)
 
       _pointLabelLastRow = 0
 
-      If _pointIndex > 0 Then
-        _xbarParameters.PointLabelVar = _factorsL(1).Var.VarNo
-        _xbarParameters.PointLabelVarFormat = _factorsL(1).Var.Format
-        _xbarParameters.PointLabelVarDataType = _factorsL(1).Var.DataType
+      If _pointLabelVarCount > 0 Then
+        _xbarParameters.PointLabelVar = _pointLabelVarFactors(1).Var.VarNo
+        _xbarParameters.PointLabelVarFormat = _pointLabelVarFactors(1).Var.Format
+        _xbarParameters.PointLabelVarDataType = _pointLabelVarFactors(1).Var.DataType
 
         _pointLabelLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParameters.PointLabelVar, _visibleCount)
 
@@ -386,7 +386,7 @@ Namespace Reporting
 
         ReDim Preserve _factorsA(_decimalPlaces)
 
-        _factorsA(_decimalPlaces) = _factorsL(1)
+        _factorsA(_decimalPlaces) = _pointLabelVarFactors(1)
 
       End If
 
@@ -495,16 +495,16 @@ Namespace Reporting
 
         If _xbarParameters.CalcRows.Method = 4 Then
           _xbarParameters.KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(221).V(0))
-          ReDim _factorsC(1)
+          ReDim _keepOneVarFactors(1)
 
-          ProcDataHelpers.InitializeFactors(_panelObjects(221).V(0), 0, 0, _pageNumber, _factorsC)
+          ProcDataHelpers.InitializeFactors(_panelObjects(221).V(0), 0, 0, _keepOneVarCount, _keepOneVarFactors)
 
           _keepOneLastRow = 0
 
-          If _pageNumber > 0 Then
-            _xbarParameters.KeepRowsCalcOneVar = _factorsC(1).Var.VarNo
-            _xbarParameters.KeepRowsCalcOneVarFormat = _factorsC(1).Var.Format
-            _xbarParameters.KeepRowsCalcOneVarDataType = _factorsC(1).Var.DataType
+          If _keepOneVarCount > 0 Then
+            _xbarParameters.KeepRowsCalcOneVar = _keepOneVarFactors(1).Var.VarNo
+            _xbarParameters.KeepRowsCalcOneVarFormat = _keepOneVarFactors(1).Var.Format
+            _xbarParameters.KeepRowsCalcOneVarDataType = _keepOneVarFactors(1).Var.DataType
 
             _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParameters.KeepRowsCalcOneVar, _visibleCount)
           End If
@@ -513,16 +513,16 @@ Namespace Reporting
 
         If _xbarParameters.CalcRows.Method = 5 Then
           _xbarParameters.RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(223).V(0))
-          ReDim _factorsD(1)
+          ReDim _removeOneVarFactors(1)
           'First find the number of vars in the object.
-          ProcDataHelpers.InitializeFactors(_panelObjects(223).V(0), 0, 0, _pageCountTotal, _factorsD)
+          ProcDataHelpers.InitializeFactors(_panelObjects(223).V(0), 0, 0, _removeOneVarCount, _removeOneVarFactors)
 
           _removeOneLastRow = 0
 
-          If _pageCountTotal > 0 Then
-            _xbarParameters.RemoveRowsCalcOneVar = _factorsD(1).Var.VarNo
-            _xbarParameters.RemoveRowsCalcOneVarFormat = _factorsD(1).Var.Format
-            _xbarParameters.RemoveRowsCalcOneVarDataType = _factorsD(1).Var.DataType
+          If _removeOneVarCount > 0 Then
+            _xbarParameters.RemoveRowsCalcOneVar = _removeOneVarFactors(1).Var.VarNo
+            _xbarParameters.RemoveRowsCalcOneVarFormat = _removeOneVarFactors(1).Var.Format
+            _xbarParameters.RemoveRowsCalcOneVarDataType = _removeOneVarFactors(1).Var.DataType
 
             _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParameters.RemoveRowsCalcOneVar, _visibleCount)
           End If
@@ -536,13 +536,13 @@ Namespace Reporting
 
           Case 4
             _outputPath = StringTable.ReadString(946769) & _
-              _factorsC(1).VarNameLabel & StringTable.ReadString(946784) & _
-              ProcDataHelpers.FormatValue(_xbarParameters.KeepRowsCalcOneVal, _factorsC(1))
+              _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & _
+              ProcDataHelpers.FormatValue(_xbarParameters.KeepRowsCalcOneVal, _keepOneVarFactors(1))
 
           Case 5
             _outputPath = StringTable.ReadString(946769) & _
-              _factorsD(1).VarNameLabel & StringTable.ReadString(946801) & _
-              ProcDataHelpers.FormatValue(_xbarParameters.RemoveRowsCalcOneVal, _factorsD(1))
+              _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & _
+              ProcDataHelpers.FormatValue(_xbarParameters.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
 
         End Select
 
@@ -552,16 +552,16 @@ Namespace Reporting
         If _xbarParameters.StagesSpecType = 0 Then
           ' auto
           _xbarParameters.StageVar = SpecParser.ParseSingleIndex(0, _panelObjects(227).V(0))
-          ReDim _factorsK(1)
+          ReDim _stageVarFactors(1)
 
-          ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _tableRows, _factorsK)
+          ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _stageVarCount, _stageVarFactors)
 
           _stageLastRow = 0
 
-          If _tableRows > 0 Then
-            _xbarParameters.StageVar = _factorsK(1).Var.VarNo
-            _xbarParameters.StageVarFormat = _factorsK(1).Var.Format
-            _xbarParameters.StageVarDataType = _factorsK(1).Var.DataType
+          If _stageVarCount > 0 Then
+            _xbarParameters.StageVar = _stageVarFactors(1).Var.VarNo
+            _xbarParameters.StageVarFormat = _stageVarFactors(1).Var.Format
+            _xbarParameters.StageVarDataType = _stageVarFactors(1).Var.DataType
 
             _stageLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParameters.StageVar, _visibleCount)
           End If
@@ -575,16 +575,16 @@ Namespace Reporting
 
         If _xbarParameters.CalcRows.RowKeepMethod = 1 Then
           _xbarParameters.KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(247).V(0))
-          ReDim _factorsG(1)
+          ReDim _keepMultVarFactors(1)
 
-          ProcDataHelpers.InitializeFactors(_panelObjects(247).V(0), 0, 0, _filterMode, _factorsG)
+          ProcDataHelpers.InitializeFactors(_panelObjects(247).V(0), 0, 0, _keepMultVarCount, _keepMultVarFactors)
 
           _keepMultLastRow = 0
 
-          If _filterMode > 0 Then
-            _xbarParameters.KeepRowsCalcMultVar = _factorsG(1).Var.VarNo
-            _xbarParameters.KeepRowsCalcMultVarFormat = _factorsG(1).Var.Format
-            _xbarParameters.KeepRowsCalcMultVarDataType = _factorsG(1).Var.DataType
+          If _keepMultVarCount > 0 Then
+            _xbarParameters.KeepRowsCalcMultVar = _keepMultVarFactors(1).Var.VarNo
+            _xbarParameters.KeepRowsCalcMultVarFormat = _keepMultVarFactors(1).Var.Format
+            _xbarParameters.KeepRowsCalcMultVarDataType = _keepMultVarFactors(1).Var.DataType
 
             _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParameters.KeepRowsCalcMultVar, _visibleCount)
           End If
@@ -592,22 +592,22 @@ Namespace Reporting
           _xbarParameters.KeepRowsCalcMultVal = CStr(_panelObjects(248).V(0))
 
           _outputPath = StringTable.ReadString(946769) & _
-            _factorsG(1).VarNameLabel & StringTable.ReadString(946784) & _
-            ProcDataHelpers.FormatValue(_xbarParameters.KeepRowsCalcMultVal, _factorsG(1))
+            _keepMultVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & _
+            ProcDataHelpers.FormatValue(_xbarParameters.KeepRowsCalcMultVal, _keepMultVarFactors(1))
         End If
 
         If _xbarParameters.CalcRows.RowKeepMethod = 2 Then
           _xbarParameters.RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(249).V(0))
-          ReDim _factorsH(1)
+          ReDim _removeMultVarFactors(1)
 
-          ProcDataHelpers.InitializeFactors(_panelObjects(249).V(0), 0, 0, _filterCount, _factorsH)
+          ProcDataHelpers.InitializeFactors(_panelObjects(249).V(0), 0, 0, _removeMultVarCount, _removeMultVarFactors)
 
           _removeMultLastRow = 0
 
-          If _filterCount > 0 Then
-            _xbarParameters.RemoveRowsCalcMultVar = _factorsH(1).Var.VarNo
-            _xbarParameters.RemoveRowsCalcMultVarFormat = _factorsH(1).Var.Format
-            _xbarParameters.RemoveRowsCalcMultVarDataType = _factorsH(1).Var.DataType
+          If _removeMultVarCount > 0 Then
+            _xbarParameters.RemoveRowsCalcMultVar = _removeMultVarFactors(1).Var.VarNo
+            _xbarParameters.RemoveRowsCalcMultVarFormat = _removeMultVarFactors(1).Var.Format
+            _xbarParameters.RemoveRowsCalcMultVarDataType = _removeMultVarFactors(1).Var.DataType
 
             _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParameters.RemoveRowsCalcMultVar, _visibleCount)
           End If
@@ -615,8 +615,8 @@ Namespace Reporting
           _xbarParameters.RemoveRowsCalcMultVal = CStr(_panelObjects(250).V(0))
 
           _outputPath = StringTable.ReadString(946769) & _
-            _factorsH(1).VarNameLabel & StringTable.ReadString(946801) & _
-            ProcDataHelpers.FormatValue(_xbarParameters.RemoveRowsCalcMultVal, _factorsH(1))
+            _removeMultVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & _
+            ProcDataHelpers.FormatValue(_xbarParameters.RemoveRowsCalcMultVal, _removeMultVarFactors(1))
         End If
       End If
 

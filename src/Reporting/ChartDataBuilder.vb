@@ -70,7 +70,7 @@ Partial Friend NotInheritable Class ChartDataBuilder
     Dim _binCount As Integer
     Dim _cellIndex As Integer
     Dim _cellCount As Integer
-    Dim _startRow As Integer
+    Dim _labelVarCount As Integer
     Dim _endRow As Integer
     Dim _dataSourceName As String
     Dim _selectedIndex As Integer
@@ -155,12 +155,12 @@ Partial Friend NotInheritable Class ChartDataBuilder
     Dim _isEnabled As Boolean
     Dim _stageLastRow As Integer
     Dim _outputPath As String
-    Dim _factorsC() As Factors.FactorType
-    Dim _factorsD() As Factors.FactorType
+    Dim _keepOneVarFactors() As Factors.FactorType
+    Dim _removeOneVarFactors() As Factors.FactorType
     Dim _factorsE() As Factors.FactorType
     Dim _factorsF() As Factors.FactorType
-    Dim _factorsG() As Factors.FactorType
-    Dim _factorsH() As Factors.FactorType
+    Dim _keepMultVarFactors() As Factors.FactorType
+    Dim _removeMultVarFactors() As Factors.FactorType
     Dim _factorsI() As Factors.FactorType
     Dim _factorsJ() As Factors.FactorType
     Dim _keepOneLastRow As Integer
@@ -171,21 +171,21 @@ Partial Friend NotInheritable Class ChartDataBuilder
     Dim _removeMultLastRow As Integer
     Dim _labelCount As Integer
     Dim _legendCount As Integer
-    Dim _pageNumber As Integer
-    Dim _pageCountTotal As Integer
+    Dim _keepOneVarCount As Integer
+    Dim _removeOneVarCount As Integer
     Dim _sortOrder As Integer
     Dim _sortKey As Integer
-    Dim _filterMode As Integer
-    Dim _filterCount As Integer
+    Dim _keepMultVarCount As Integer
+    Dim _removeMultVarCount As Integer
     Dim _averageCount As Integer
     Dim _groupCount As Integer
-    Dim _factorsK() As Factors.FactorType
-    Dim _tableRows As Integer
+    Dim _stageVarFactors() As Factors.FactorType
+    Dim _stageVarCount As Integer
     Dim _lowerBounds() As Double
     Dim _tableColumns As Integer
     Dim _upperIndex As Integer
-    Dim _factorsL() As Factors.FactorType
-    Dim _pointIndex As Integer
+    Dim _pointLabelVarFactors() As Factors.FactorType
+    Dim _pointLabelVarCount As Integer
     Dim _pointLabelLastRow As Integer
     Dim _columnHeaders() As String
     Dim _rowHeaders() As String

@@ -55,30 +55,30 @@ Namespace Reporting
             _reportTitle = ""
             If _xbarParams.InputType = 0 Then
                 _xbarParams.RespVar = SpecParser.ParseSingleIndex(0, _panelObjects(208).V(0))
-                ReDim _factorsInteraction(1)
-                ProcDataHelpers.InitializeFactors(_panelObjects(208).V(0), 0, 0, _labelIndex, _factorsInteraction)
+                ReDim _respVarFactors(1)
+                ProcDataHelpers.InitializeFactors(_panelObjects(208).V(0), 0, 0, _respVarCount, _respVarFactors)
                 _respLastRow = 0
                 ' Number, format and data type are taken from the factor only when one comes back.
                 ' Otherwise RespVar keeps the parsed index.
-                If _labelIndex > 0 Then
-                    _xbarParams.RespVar = _factorsInteraction(1).Var.VarNo
-                    _xbarParams.RespVarFormat = _factorsInteraction(1).Var.Format
-                    _xbarParams.RespVarDataType = _factorsInteraction(1).Var.DataType
+                If _respVarCount > 0 Then
+                    _xbarParams.RespVar = _respVarFactors(1).Var.VarNo
+                    _xbarParams.RespVarFormat = _respVarFactors(1).Var.Format
+                    _xbarParams.RespVarDataType = _respVarFactors(1).Var.DataType
                     _respLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParams.RespVar, _footerRowIndex)
-                    _reportTitle = _factorsInteraction(1).VarNameLabel
+                    _reportTitle = _respVarFactors(1).VarNameLabel
                 End If
                 ' SubgroupType 0 reads subgroup ids from a column; any other value uses the fixed
                 ' SubgroupSize.
                 _xbarParams.SubgroupType = CInt(_panelObjects(225).V(0))
                 If _xbarParams.SubgroupType = 0 Then
                     _xbarParams.SubgroupVar = SpecParser.ParseSingleIndex(0, _panelObjects(209).V(0))
-                    ReDim _factorsRandom(1)
-                    ProcDataHelpers.InitializeFactors(_panelObjects(209).V(0), 0, 0, _labelCount, _factorsRandom)
+                    ReDim _subgroupVarFactors(1)
+                    ProcDataHelpers.InitializeFactors(_panelObjects(209).V(0), 0, 0, _subgroupVarCount, _subgroupVarFactors)
                     _subgroupLastRow = 0
-                    If _labelCount > 0 Then
-                        _xbarParams.SubgroupVar = _factorsRandom(1).Var.VarNo
-                        _xbarParams.SubgroupVarFormat = _factorsRandom(1).Var.Format
-                        _xbarParams.SubgroupVarDataType = _factorsRandom(1).Var.DataType
+                    If _subgroupVarCount > 0 Then
+                        _xbarParams.SubgroupVar = _subgroupVarFactors(1).Var.VarNo
+                        _xbarParams.SubgroupVarFormat = _subgroupVarFactors(1).Var.Format
+                        _xbarParams.SubgroupVarDataType = _subgroupVarFactors(1).Var.DataType
                         _subgroupLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParams.SubgroupVar, _footerRowIndex)
                     End If
                 Else
@@ -98,26 +98,26 @@ Namespace Reporting
             If _xbarParams.StageType = 0 Then
                 If _xbarParams.CalcRows.Method = 4 Then
                     _xbarParams.KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(217).V(0))
-                    ReDim _factorsBlock(1)
-                    ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _sectionCount, _factorsBlock)
+                    ReDim _keepOneVarFactors(1)
+                    ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _keepOneVarCount, _keepOneVarFactors)
                     _keepOneLastRow = 0
-                    If _sectionCount > 0 Then
-                        _xbarParams.KeepRowsCalcOneVar = _factorsBlock(1).Var.VarNo
-                        _xbarParams.KeepRowsCalcOneVarFormat = _factorsBlock(1).Var.Format
-                        _xbarParams.KeepRowsCalcOneVarDataType = _factorsBlock(1).Var.DataType
+                    If _keepOneVarCount > 0 Then
+                        _xbarParams.KeepRowsCalcOneVar = _keepOneVarFactors(1).Var.VarNo
+                        _xbarParams.KeepRowsCalcOneVarFormat = _keepOneVarFactors(1).Var.Format
+                        _xbarParams.KeepRowsCalcOneVarDataType = _keepOneVarFactors(1).Var.DataType
                         _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParams.KeepRowsCalcOneVar, _footerRowIndex)
                     End If
                     _xbarParams.KeepRowsCalcOneVal = CStr(_panelObjects(218).V(0))
                 End If
                 If _xbarParams.CalcRows.Method = 5 Then
                     _xbarParams.RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(219).V(0))
-                    ReDim _factorsError(1)
-                    ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _rulerIndex, _factorsError)
+                    ReDim _removeOneVarFactors(1)
+                    ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _removeOneVarCount, _removeOneVarFactors)
                     _removeOneLastRow = 0
-                    If _rulerIndex > 0 Then
-                        _xbarParams.RemoveRowsCalcOneVar = _factorsError(1).Var.VarNo
-                        _xbarParams.RemoveRowsCalcOneVarFormat = _factorsError(1).Var.Format
-                        _xbarParams.RemoveRowsCalcOneVarDataType = _factorsError(1).Var.DataType
+                    If _removeOneVarCount > 0 Then
+                        _xbarParams.RemoveRowsCalcOneVar = _removeOneVarFactors(1).Var.VarNo
+                        _xbarParams.RemoveRowsCalcOneVarFormat = _removeOneVarFactors(1).Var.Format
+                        _xbarParams.RemoveRowsCalcOneVarDataType = _removeOneVarFactors(1).Var.DataType
                         _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParams.RemoveRowsCalcOneVar, _footerRowIndex)
                     End If
                     _xbarParams.RemoveRowsCalcOneVal = CStr(_panelObjects(220).V(0))
@@ -128,10 +128,10 @@ Namespace Reporting
                     Select Case _xbarParams.CalcRows.Method
                         Case 4
                             _xbarParams.CalcRows.RowKeepMethod = 1
-                            _dataSourceName = StringTable.ReadString(946769) & _factorsBlock(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_xbarParams.KeepRowsCalcOneVal, _factorsBlock(1))
+                            _dataSourceName = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_xbarParams.KeepRowsCalcOneVal, _keepOneVarFactors(1))
                         Case 5
                             _xbarParams.CalcRows.RowKeepMethod = 1
-                            _dataSourceName = StringTable.ReadString(946769) & _factorsError(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_xbarParams.RemoveRowsCalcOneVal, _factorsError(1))
+                            _dataSourceName = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_xbarParams.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
                     End Select
                 Else
                     Select Case _xbarParams.CalcRows.Method
@@ -144,9 +144,9 @@ Namespace Reporting
                         Case 3
                             _dataSourceName = StringTable.ReadString(1018302) & _panelObjects(163).V(0) & StringTable.ReadString(946911)
                         Case 4
-                            _dataSourceName = StringTable.ReadString(946769) & _factorsBlock(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_xbarParams.KeepRowsCalcOneVal, _factorsBlock(1))
+                            _dataSourceName = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_xbarParams.KeepRowsCalcOneVal, _keepOneVarFactors(1))
                         Case 5
-                            _dataSourceName = StringTable.ReadString(946769) & _factorsError(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_xbarParams.RemoveRowsCalcOneVal, _factorsError(1))
+                            _dataSourceName = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_xbarParams.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
                     End Select
                 End If
             Else
@@ -156,13 +156,13 @@ Namespace Reporting
                 _xbarParams.CalcRows.RowKeepMethod = CInt(_panelObjects(241).V(0))
                 If _xbarParams.StagesSpecType = 0 Then
                     _xbarParams.StageVar = SpecParser.ParseSingleIndex(0, _panelObjects(227).V(0))
-                    ReDim _factorsCovariate(1)
-                    ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _entryCount, _factorsCovariate)
+                    ReDim _stageVarFactors(1)
+                    ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _stageVarCount, _stageVarFactors)
                     _stageLastRow = 0
-                    If _entryCount > 0 Then
-                        _xbarParams.StageVar = _factorsCovariate(1).Var.VarNo
-                        _xbarParams.StageVarFormat = _factorsCovariate(1).Var.Format
-                        _xbarParams.StageVarDataType = _factorsCovariate(1).Var.DataType
+                    If _stageVarCount > 0 Then
+                        _xbarParams.StageVar = _stageVarFactors(1).Var.VarNo
+                        _xbarParams.StageVarFormat = _stageVarFactors(1).Var.Format
+                        _xbarParams.StageVarDataType = _stageVarFactors(1).Var.DataType
                         _stageLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParams.StageVar, _footerRowIndex)
                     End If
                     _xbarParams.CalcRows.Method = 7
@@ -174,31 +174,31 @@ Namespace Reporting
                 _dataSourceName = StringTable.ReadString(1018361)
                 If _xbarParams.CalcRows.RowKeepMethod = 1 Then
                     _xbarParams.KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(242).V(0))
-                    ReDim _factorsLevel(1)
-                    ProcDataHelpers.InitializeFactors(_panelObjects(242).V(0), 0, 0, _panelCount, _factorsLevel)
+                    ReDim _keepMultVarFactors(1)
+                    ProcDataHelpers.InitializeFactors(_panelObjects(242).V(0), 0, 0, _keepMultVarCount, _keepMultVarFactors)
                     _keepMultLastRow = 0
-                    If _panelCount > 0 Then
-                        _xbarParams.KeepRowsCalcMultVar = _factorsLevel(1).Var.VarNo
-                        _xbarParams.KeepRowsCalcMultVarFormat = _factorsLevel(1).Var.Format
-                        _xbarParams.KeepRowsCalcMultVarDataType = _factorsLevel(1).Var.DataType
+                    If _keepMultVarCount > 0 Then
+                        _xbarParams.KeepRowsCalcMultVar = _keepMultVarFactors(1).Var.VarNo
+                        _xbarParams.KeepRowsCalcMultVarFormat = _keepMultVarFactors(1).Var.Format
+                        _xbarParams.KeepRowsCalcMultVarDataType = _keepMultVarFactors(1).Var.DataType
                         _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParams.KeepRowsCalcMultVar, _footerRowIndex)
                     End If
                     _xbarParams.KeepRowsCalcMultVal = CStr(_panelObjects(243).V(0))
-                    _dataSourceName = StringTable.ReadString(946769) & _factorsLevel(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_xbarParams.KeepRowsCalcMultVal, _factorsLevel(1))
+                    _dataSourceName = StringTable.ReadString(946769) & _keepMultVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_xbarParams.KeepRowsCalcMultVal, _keepMultVarFactors(1))
                 End If
                 If _xbarParams.CalcRows.RowKeepMethod = 2 Then
                     _xbarParams.RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(244).V(0))
-                    ReDim _factorsOrder(1)
-                    ProcDataHelpers.InitializeFactors(_panelObjects(244).V(0), 0, 0, _objectIndex, _factorsOrder)
+                    ReDim _removeMultVarFactors(1)
+                    ProcDataHelpers.InitializeFactors(_panelObjects(244).V(0), 0, 0, _removeMultVarCount, _removeMultVarFactors)
                     _removeMultLastRow = 0
-                    If _objectIndex > 0 Then
-                        _xbarParams.RemoveRowsCalcMultVar = _factorsOrder(1).Var.VarNo
-                        _xbarParams.RemoveRowsCalcMultVarFormat = _factorsOrder(1).Var.Format
-                        _xbarParams.RemoveRowsCalcMultVarDataType = _factorsOrder(1).Var.DataType
+                    If _removeMultVarCount > 0 Then
+                        _xbarParams.RemoveRowsCalcMultVar = _removeMultVarFactors(1).Var.VarNo
+                        _xbarParams.RemoveRowsCalcMultVarFormat = _removeMultVarFactors(1).Var.Format
+                        _xbarParams.RemoveRowsCalcMultVarDataType = _removeMultVarFactors(1).Var.DataType
                         _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParams.RemoveRowsCalcMultVar, _footerRowIndex)
                     End If
                     _xbarParams.RemoveRowsCalcMultVal = CStr(_panelObjects(245).V(0))
-                    _dataSourceName = StringTable.ReadString(946769) & _factorsOrder(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_xbarParams.RemoveRowsCalcMultVal, _factorsOrder(1))
+                    _dataSourceName = StringTable.ReadString(946769) & _removeMultVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_xbarParams.RemoveRowsCalcMultVal, _removeMultVarFactors(1))
                 End If
             End If
             _xbarParams.RSpecType = CInt(_panelObjects(233).V(0))
@@ -297,22 +297,22 @@ Namespace Reporting
             ' It is read again here, and the label and data column lookups below use this value.
             _footerRowIndex = ProcDataHelpers.GetNonEmptyRowCount()
             _xbarParams.LabelVar = SpecParser.ParseSingleIndex(0, _panelObjects(2).V(0))
-            ReDim _factorsMain(1)
-            ProcDataHelpers.InitializeFactors(_panelObjects(2).V(0), 0, 0, _gridCellCount, _factorsMain)
+            ReDim _labelVarFactors(1)
+            ProcDataHelpers.InitializeFactors(_panelObjects(2).V(0), 0, 0, _labelVarCount, _labelVarFactors)
             _printWidth = 0
-            If _gridCellCount > 0 Then
-                _xbarParams.LabelVar = _factorsMain(1).Var.VarNo
-                _xbarParams.LabelVarFormat = _factorsMain(1).Var.Format
+            If _labelVarCount > 0 Then
+                _xbarParams.LabelVar = _labelVarFactors(1).Var.VarNo
+                _xbarParams.LabelVarFormat = _labelVarFactors(1).Var.Format
                 _printWidth = ProcDataHelpers.FindLastFilledRow(_xbarParams.LabelVar, _footerRowIndex)
             End If
             _xbarParams.PointLabelVar = SpecParser.ParseSingleIndex(0, _panelObjects(228).V(0))
-            ReDim _factorsNested(1)
-            ProcDataHelpers.InitializeFactors(_panelObjects(228).V(0), 0, 0, _entryIndex, _factorsNested)
+            ReDim _pointLabelVarFactors(1)
+            ProcDataHelpers.InitializeFactors(_panelObjects(228).V(0), 0, 0, _pointLabelVarCount, _pointLabelVarFactors)
             _pointLabelLastRow = 0
-            If _entryIndex > 0 Then
-                _xbarParams.PointLabelVar = _factorsNested(1).Var.VarNo
-                _xbarParams.PointLabelVarFormat = _factorsNested(1).Var.Format
-                _xbarParams.PointLabelVarDataType = _factorsNested(1).Var.DataType
+            If _pointLabelVarCount > 0 Then
+                _xbarParams.PointLabelVar = _pointLabelVarFactors(1).Var.VarNo
+                _xbarParams.PointLabelVarFormat = _pointLabelVarFactors(1).Var.Format
+                _xbarParams.PointLabelVarDataType = _pointLabelVarFactors(1).Var.DataType
                 _pointLabelLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParams.PointLabelVar, _footerRowIndex)
             End If
             If _xbarParams.InputType = 1 Then
@@ -341,7 +341,7 @@ Namespace Reporting
                 ' ReDim Preserve keeps the data variables in 1 to NumVars and places the label
                 ' variable after them.
                 ReDim Preserve _factorsStratum(_activeIndex)
-                _factorsStratum(_activeIndex) = _factorsMain(1)
+                _factorsStratum(_activeIndex) = _labelVarFactors(1)
             Else
                 _activeIndex = _xbarParams.NumVars
             End If
@@ -355,7 +355,7 @@ Namespace Reporting
                 _activeIndex = _xbarParams.NumVars + 2
                 _reportColumnCount = _activeIndex
                 ReDim Preserve _factorsStratum(_activeIndex)
-                _factorsStratum(_activeIndex) = _factorsNested(1)
+                _factorsStratum(_activeIndex) = _pointLabelVarFactors(1)
             End If
             ' Index 0 holds a fixed heading with an empty value; indices 1 to _activeIndex hold
             ' the variables.
@@ -473,26 +473,26 @@ Namespace Reporting
             If _xbarParams.StageType = 0 Then
                 If _xbarParams.CalcRows.Method = 4 Then
                     _xbarParams.KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(221).V(0))
-                    ReDim _factorsBlock(1)
-                    ProcDataHelpers.InitializeFactors(_panelObjects(221).V(0), 0, 0, _sectionCount, _factorsBlock)
+                    ReDim _keepOneVarFactors(1)
+                    ProcDataHelpers.InitializeFactors(_panelObjects(221).V(0), 0, 0, _keepOneVarCount, _keepOneVarFactors)
                     _keepOneLastRow = 0
-                    If _sectionCount > 0 Then
-                        _xbarParams.KeepRowsCalcOneVar = _factorsBlock(1).Var.VarNo
-                        _xbarParams.KeepRowsCalcOneVarFormat = _factorsBlock(1).Var.Format
-                        _xbarParams.KeepRowsCalcOneVarDataType = _factorsBlock(1).Var.DataType
+                    If _keepOneVarCount > 0 Then
+                        _xbarParams.KeepRowsCalcOneVar = _keepOneVarFactors(1).Var.VarNo
+                        _xbarParams.KeepRowsCalcOneVarFormat = _keepOneVarFactors(1).Var.Format
+                        _xbarParams.KeepRowsCalcOneVarDataType = _keepOneVarFactors(1).Var.DataType
                         _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParams.KeepRowsCalcOneVar, _footerRowIndex)
                     End If
                     _xbarParams.KeepRowsCalcOneVal = CStr(_panelObjects(222).V(0))
                 End If
                 If _xbarParams.CalcRows.Method = 5 Then
                     _xbarParams.RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(223).V(0))
-                    ReDim _factorsError(1)
-                    ProcDataHelpers.InitializeFactors(_panelObjects(223).V(0), 0, 0, _rulerIndex, _factorsError)
+                    ReDim _removeOneVarFactors(1)
+                    ProcDataHelpers.InitializeFactors(_panelObjects(223).V(0), 0, 0, _removeOneVarCount, _removeOneVarFactors)
                     _removeOneLastRow = 0
-                    If _rulerIndex > 0 Then
-                        _xbarParams.RemoveRowsCalcOneVar = _factorsError(1).Var.VarNo
-                        _xbarParams.RemoveRowsCalcOneVarFormat = _factorsError(1).Var.Format
-                        _xbarParams.RemoveRowsCalcOneVarDataType = _factorsError(1).Var.DataType
+                    If _removeOneVarCount > 0 Then
+                        _xbarParams.RemoveRowsCalcOneVar = _removeOneVarFactors(1).Var.VarNo
+                        _xbarParams.RemoveRowsCalcOneVarFormat = _removeOneVarFactors(1).Var.Format
+                        _xbarParams.RemoveRowsCalcOneVarDataType = _removeOneVarFactors(1).Var.DataType
                         _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParams.RemoveRowsCalcOneVar, _footerRowIndex)
                     End If
                     _xbarParams.RemoveRowsCalcOneVal = CStr(_panelObjects(224).V(0))
@@ -501,10 +501,10 @@ Namespace Reporting
                     Select Case _xbarParams.CalcRows.Method
                         Case 4
                             _xbarParams.CalcRows.RowKeepMethod = 1
-                            _dataSourceName = StringTable.ReadString(946769) & _factorsBlock(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_xbarParams.KeepRowsCalcOneVal, _factorsBlock(1))
+                            _dataSourceName = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_xbarParams.KeepRowsCalcOneVal, _keepOneVarFactors(1))
                         Case 5
                             _xbarParams.CalcRows.RowKeepMethod = 1
-                            _dataSourceName = StringTable.ReadString(946769) & _factorsError(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_xbarParams.RemoveRowsCalcOneVal, _factorsError(1))
+                            _dataSourceName = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_xbarParams.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
                     End Select
                 Else
                     Select Case _xbarParams.CalcRows.Method
@@ -517,9 +517,9 @@ Namespace Reporting
                         Case 3
                             _dataSourceName = StringTable.ReadString(1018302) & _panelObjects(164).V(0) & StringTable.ReadString(946911)
                         Case 4
-                            _dataSourceName = StringTable.ReadString(946769) & _factorsBlock(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_xbarParams.KeepRowsCalcOneVal, _factorsBlock(1))
+                            _dataSourceName = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_xbarParams.KeepRowsCalcOneVal, _keepOneVarFactors(1))
                         Case 5
-                            _dataSourceName = StringTable.ReadString(946769) & _factorsError(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_xbarParams.RemoveRowsCalcOneVal, _factorsError(1))
+                            _dataSourceName = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_xbarParams.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
                     End Select
                 End If
             Else
@@ -527,13 +527,13 @@ Namespace Reporting
                 If _xbarParams.StagesSpecType = 0 Then
                     ' The stage variable comes from entry 227 in both passes.
                     _xbarParams.StageVar = SpecParser.ParseSingleIndex(0, _panelObjects(227).V(0))
-                    ReDim _factorsCovariate(1)
-                    ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _entryCount, _factorsCovariate)
+                    ReDim _stageVarFactors(1)
+                    ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _stageVarCount, _stageVarFactors)
                     _stageLastRow = 0
-                    If _entryCount > 0 Then
-                        _xbarParams.StageVar = _factorsCovariate(1).Var.VarNo
-                        _xbarParams.StageVarFormat = _factorsCovariate(1).Var.Format
-                        _xbarParams.StageVarDataType = _factorsCovariate(1).Var.DataType
+                    If _stageVarCount > 0 Then
+                        _xbarParams.StageVar = _stageVarFactors(1).Var.VarNo
+                        _xbarParams.StageVarFormat = _stageVarFactors(1).Var.Format
+                        _xbarParams.StageVarDataType = _stageVarFactors(1).Var.DataType
                         _stageLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParams.StageVar, _footerRowIndex)
                     End If
                     _xbarParams.CalcRows.Method = 7
@@ -543,31 +543,31 @@ Namespace Reporting
                 _dataSourceName = StringTable.ReadString(1018361)
                 If _xbarParams.CalcRows.RowKeepMethod = 1 Then
                     _xbarParams.KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(247).V(0))
-                    ReDim _factorsLevel(1)
-                    ProcDataHelpers.InitializeFactors(_panelObjects(247).V(0), 0, 0, _panelCount, _factorsLevel)
+                    ReDim _keepMultVarFactors(1)
+                    ProcDataHelpers.InitializeFactors(_panelObjects(247).V(0), 0, 0, _keepMultVarCount, _keepMultVarFactors)
                     _keepMultLastRow = 0
-                    If _panelCount > 0 Then
-                        _xbarParams.KeepRowsCalcMultVar = _factorsLevel(1).Var.VarNo
-                        _xbarParams.KeepRowsCalcMultVarFormat = _factorsLevel(1).Var.Format
-                        _xbarParams.KeepRowsCalcMultVarDataType = _factorsLevel(1).Var.DataType
+                    If _keepMultVarCount > 0 Then
+                        _xbarParams.KeepRowsCalcMultVar = _keepMultVarFactors(1).Var.VarNo
+                        _xbarParams.KeepRowsCalcMultVarFormat = _keepMultVarFactors(1).Var.Format
+                        _xbarParams.KeepRowsCalcMultVarDataType = _keepMultVarFactors(1).Var.DataType
                         _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParams.KeepRowsCalcMultVar, _footerRowIndex)
                     End If
                     _xbarParams.KeepRowsCalcMultVal = CStr(_panelObjects(248).V(0))
-                    _dataSourceName = StringTable.ReadString(946769) & _factorsLevel(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_xbarParams.KeepRowsCalcMultVal, _factorsLevel(1))
+                    _dataSourceName = StringTable.ReadString(946769) & _keepMultVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_xbarParams.KeepRowsCalcMultVal, _keepMultVarFactors(1))
                 End If
                 If _xbarParams.CalcRows.RowKeepMethod = 2 Then
                     _xbarParams.RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(249).V(0))
-                    ReDim _factorsOrder(1)
-                    ProcDataHelpers.InitializeFactors(_panelObjects(249).V(0), 0, 0, _objectIndex, _factorsOrder)
+                    ReDim _removeMultVarFactors(1)
+                    ProcDataHelpers.InitializeFactors(_panelObjects(249).V(0), 0, 0, _removeMultVarCount, _removeMultVarFactors)
                     _removeMultLastRow = 0
-                    If _objectIndex > 0 Then
-                        _xbarParams.RemoveRowsCalcMultVar = _factorsOrder(1).Var.VarNo
-                        _xbarParams.RemoveRowsCalcMultVarFormat = _factorsOrder(1).Var.Format
-                        _xbarParams.RemoveRowsCalcMultVarDataType = _factorsOrder(1).Var.DataType
+                    If _removeMultVarCount > 0 Then
+                        _xbarParams.RemoveRowsCalcMultVar = _removeMultVarFactors(1).Var.VarNo
+                        _xbarParams.RemoveRowsCalcMultVarFormat = _removeMultVarFactors(1).Var.Format
+                        _xbarParams.RemoveRowsCalcMultVarDataType = _removeMultVarFactors(1).Var.DataType
                         _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_xbarParams.RemoveRowsCalcMultVar, _footerRowIndex)
                     End If
                     _xbarParams.RemoveRowsCalcMultVal = CStr(_panelObjects(250).V(0))
-                    _dataSourceName = StringTable.ReadString(946769) & _factorsOrder(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_xbarParams.RemoveRowsCalcMultVal, _factorsOrder(1))
+                    _dataSourceName = StringTable.ReadString(946769) & _removeMultVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_xbarParams.RemoveRowsCalcMultVal, _removeMultVarFactors(1))
                 End If
             End If
             ' Fixed settings for the second pass. The first-pass values remain only in

@@ -205,7 +205,7 @@ Namespace Reporting
 							' number.
 							_chartTitle = CStr(_cellGrid(i, _xbarParams.SubgroupSize + 1))
 							If (_chartTitle > "") Then
-								_pointLabels(_xbarParams.obscount) = ProcDataHelpers.FormatValue(_chartTitle, _factorsMain(1))
+								_pointLabels(_xbarParams.obscount) = ProcDataHelpers.FormatValue(_chartTitle, _labelVarFactors(1))
 							Else
 								_pointLabels(_xbarParams.obscount) = Format(i, "")
 							End If
@@ -215,7 +215,7 @@ Namespace Reporting
 						If (_xbarParams.PointLabelVar > 0) Then
 							_chartTitle = CStr(_cellGrid(i, _xbarParams.SubgroupSize + 2))
 							If (_chartTitle > "") Then
-								_labelTexts(_xbarParams.obscount) = ProcDataHelpers.FormatValue(_chartTitle, _factorsNested(1))
+								_labelTexts(_xbarParams.obscount) = ProcDataHelpers.FormatValue(_chartTitle, _pointLabelVarFactors(1))
 							Else
 								_labelTexts(_xbarParams.obscount) = ""
 							End If
@@ -433,7 +433,7 @@ Namespace Reporting
 								If (_xbarParams.LabelVar > 0) Then
 									_chartTitle = CStr(_valueRecords(_xbarParams.LabelVar))
 									If (_chartTitle > "") Then
-										_pointLabels(_xbarParams.obscount) = ProcDataHelpers.FormatValue(_chartTitle, _factorsMain(1))
+										_pointLabels(_xbarParams.obscount) = ProcDataHelpers.FormatValue(_chartTitle, _labelVarFactors(1))
 									Else
 										_pointLabels(_xbarParams.obscount) = Format(_modelTermCount, "")
 									End If
@@ -444,7 +444,7 @@ Namespace Reporting
 								If (_xbarParams.PointLabelVar > 0) Then
 									_chartTitle = CStr(_valueRecords(_xbarParams.PointLabelVar))
 									If (_chartTitle > "") Then
-										_labelTexts(_xbarParams.obscount) = ProcDataHelpers.FormatValue(_chartTitle, _factorsNested(1))
+										_labelTexts(_xbarParams.obscount) = ProcDataHelpers.FormatValue(_chartTitle, _pointLabelVarFactors(1))
 									Else
 										_labelTexts(_xbarParams.obscount) = ""
 									End If

@@ -96,18 +96,18 @@ Partial Friend NotInheritable Class ChartLayoutState
     Private _tickCount As Integer
     Private _axisStartValue As Double
     Private _axisEndValue As Double
-    Private _factorsMain As Factors.FactorType()
-    Private _factorsInteraction As Factors.FactorType()
-    Private _factorsRandom As Factors.FactorType()
-    Private _factorsNested As Factors.FactorType()
-    Private _factorsCovariate As Factors.FactorType()
+    Private _labelVarFactors As Factors.FactorType()
+    Private _respVarFactors As Factors.FactorType()
+    Private _subgroupVarFactors As Factors.FactorType()
+    Private _pointLabelVarFactors As Factors.FactorType()
+    Private _stageVarFactors As Factors.FactorType()
     Private _factorsFixed As Factors.FactorType()
-    Private _factorsBlock As Factors.FactorType()
-    Private _factorsError As Factors.FactorType()
+    Private _keepOneVarFactors As Factors.FactorType()
+    Private _removeOneVarFactors As Factors.FactorType()
     Private _factorsTotal As Factors.FactorType()
     Private _factorsSource As Factors.FactorType()
-    Private _factorsLevel As Factors.FactorType()
-    Private _factorsOrder As Factors.FactorType()
+    Private _keepMultVarFactors As Factors.FactorType()
+    Private _removeMultVarFactors As Factors.FactorType()
     Private _factorsWeight As Factors.FactorType()
     Private _factorsAlias As Factors.FactorType()
     Private _meanSquare As Double
@@ -153,24 +153,24 @@ Partial Friend NotInheritable Class ChartLayoutState
     Private _gridValues As Double()
     Private _cursorIndex As Integer
     Private _chartCount As Integer
-    Private _gridCellCount As Integer
+    Private _labelVarCount As Integer
     Private _barCount As Integer
     Private _barIndex As Integer
     Private _axisDivisions As Integer
     Private _minorTickCount As Integer
     Private _majorTickCount As Integer
     Private _tickIndex As Integer
-    Private _labelIndex As Integer
-    Private _labelCount As Integer
-    Private _entryIndex As Integer
-    Private _entryCount As Integer
+    Private _respVarCount As Integer
+    Private _subgroupVarCount As Integer
+    Private _pointLabelVarCount As Integer
+    Private _stageVarCount As Integer
     Private _sectionIndex As Integer
-    Private _sectionCount As Integer
-    Private _rulerIndex As Integer
+    Private _keepOneVarCount As Integer
+    Private _removeOneVarCount As Integer
     Private _rulerCount As Integer
     Private _panelIndex As Integer
-    Private _panelCount As Integer
-    Private _objectIndex As Integer
+    Private _keepMultVarCount As Integer
+    Private _removeMultVarCount As Integer
     Private _objectCount As Integer
     Private _variableIndex As Integer
     Private _includeRow As Boolean

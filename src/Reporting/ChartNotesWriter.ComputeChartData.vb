@@ -197,7 +197,7 @@ Partial Friend NotInheritable Class ChartNotesWriter
                     ' in the one after that. A blank label falls back to the row number.
                     _suffix = CStr(_cellValues(Chartrow, _parameters.SubgroupSize + 1))
                     If _suffix > "" Then
-                        PointNotes(_parameters.obscount) = ProcDataHelpers.FormatValue(_suffix, _primaryFactors(1))
+                        PointNotes(_parameters.obscount) = ProcDataHelpers.FormatValue(_suffix, _labelVarFactors(1))
                     Else
                         PointNotes(_parameters.obscount) = Format(Chartrow, "")
                     End If
@@ -208,7 +208,7 @@ Partial Friend NotInheritable Class ChartNotesWriter
                 If _parameters.PointLabelVar > 0 Then
                     _suffix = CStr(_cellValues(Chartrow, _parameters.SubgroupSize + 2))
                     If _suffix > "" Then
-                        PointTags(_parameters.obscount) = ProcDataHelpers.FormatValue(_suffix, _interactionFactors(1))
+                        PointTags(_parameters.obscount) = ProcDataHelpers.FormatValue(_suffix, _pointLabelVarFactors(1))
                     Else
                         PointTags(_parameters.obscount) = ""
                     End If
@@ -412,7 +412,7 @@ Partial Friend NotInheritable Class ChartNotesWriter
                         If _parameters.LabelVar > 0 Then
                             _suffix = CStr(_auxiliaryRows(_parameters.LabelVar))
                             If _suffix > "" Then
-                                PointNotes(_parameters.obscount) = ProcDataHelpers.FormatValue(_suffix, _primaryFactors(1))
+                                PointNotes(_parameters.obscount) = ProcDataHelpers.FormatValue(_suffix, _labelVarFactors(1))
                             Else
                                 PointNotes(_parameters.obscount) = Format(_bandCount, "")
                             End If
@@ -423,7 +423,7 @@ Partial Friend NotInheritable Class ChartNotesWriter
                         If _parameters.PointLabelVar > 0 Then
                             _suffix = CStr(_auxiliaryRows(_parameters.PointLabelVar))
                             If _suffix > "" Then
-                                PointTags(_parameters.obscount) = ProcDataHelpers.FormatValue(_suffix, _interactionFactors(1))
+                                PointTags(_parameters.obscount) = ProcDataHelpers.FormatValue(_suffix, _pointLabelVarFactors(1))
                             Else
                                 PointTags(_parameters.obscount) = ""
                             End If

@@ -59,30 +59,30 @@ Partial Friend NotInheritable Class ChartNotesWriter
         _auxiliaryNote = ""
         If _parameters.InputType = 0 Then
             _parameters.RespVar = SpecParser.ParseSingleIndex(0, PanelObjects(208).V(0))
-            ReDim _secondaryFactors(1)
-            ProcDataHelpers.InitializeFactors(PanelObjects(208).V(0), 0, 0, _lookaheadCount, _secondaryFactors)
+            ReDim _respVarFactors(1)
+            ProcDataHelpers.InitializeFactors(PanelObjects(208).V(0), 0, 0, _respVarCount, _respVarFactors)
             _respLastRow = 0
             ' When the response spec yields no factor, RespVar keeps the ParseSingleIndex result
             ' and _respLastRow stays 0.
-            If _lookaheadCount > 0 Then
-                _parameters.RespVar = _secondaryFactors(1).Var.VarNo
-                _parameters.RespVarFormat = _secondaryFactors(1).Var.Format
-                _parameters.RespVarDataType = _secondaryFactors(1).Var.DataType
+            If _respVarCount > 0 Then
+                _parameters.RespVar = _respVarFactors(1).Var.VarNo
+                _parameters.RespVarFormat = _respVarFactors(1).Var.Format
+                _parameters.RespVarDataType = _respVarFactors(1).Var.DataType
                 _respLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RespVar, _reportColumnsPerPage)
-                _auxiliaryNote = _secondaryFactors(1).VarNameLabel
+                _auxiliaryNote = _respVarFactors(1).VarNameLabel
             End If
 
             _parameters.SubgroupType = CInt(PanelObjects(225).V(0)) ' is Subgroup Var ( or Constant)
 
             If _parameters.SubgroupType = ZENDEZO.Enums._QCStagesSpecType.Var Then
                 _parameters.SubgroupVar = SpecParser.ParseSingleIndex(0, PanelObjects(209).V(0))
-                ReDim _tertiaryFactors(1)
-                ProcDataHelpers.InitializeFactors(PanelObjects(209).V(0), 0, 0, _windowSize, _tertiaryFactors)
+                ReDim _subgroupVarFactors(1)
+                ProcDataHelpers.InitializeFactors(PanelObjects(209).V(0), 0, 0, _subgroupVarCount, _subgroupVarFactors)
                 _subgroupLastRow = 0
-                If _windowSize > 0 Then
-                    _parameters.SubgroupVar = _tertiaryFactors(1).Var.VarNo
-                    _parameters.SubgroupVarFormat = _tertiaryFactors(1).Var.Format
-                    _parameters.SubgroupVarDataType = _tertiaryFactors(1).Var.DataType
+                If _subgroupVarCount > 0 Then
+                    _parameters.SubgroupVar = _subgroupVarFactors(1).Var.VarNo
+                    _parameters.SubgroupVarFormat = _subgroupVarFactors(1).Var.Format
+                    _parameters.SubgroupVarDataType = _subgroupVarFactors(1).Var.DataType
                     _subgroupLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.SubgroupVar, _reportColumnsPerPage)
                 End If
             Else
@@ -106,27 +106,27 @@ Partial Friend NotInheritable Class ChartNotesWriter
         If _parameters.StageType = StageType.NotSubsequent Then
             If _parameters.CalcRows.Method = CalcMethodType.KeepOneRowType Then
                 _parameters.KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, PanelObjects(217).V(0))
-                ReDim _covariateFactors(1)
-                ProcDataHelpers.InitializeFactors(PanelObjects(217).V(0), 0, 0, _cursorIndex, _covariateFactors)
+                ReDim _keepOneVarFactors(1)
+                ProcDataHelpers.InitializeFactors(PanelObjects(217).V(0), 0, 0, _keepOneVarCount, _keepOneVarFactors)
                 _keepOneLastRow = 0
-                If _cursorIndex > 0 Then
-                    _parameters.KeepRowsCalcOneVar = _covariateFactors(1).Var.VarNo
-                    _parameters.KeepRowsCalcOneVarFormat = _covariateFactors(1).Var.Format
-                    _parameters.KeepRowsCalcOneVarDataType = _covariateFactors(1).Var.DataType
+                If _keepOneVarCount > 0 Then
+                    _parameters.KeepRowsCalcOneVar = _keepOneVarFactors(1).Var.VarNo
+                    _parameters.KeepRowsCalcOneVarFormat = _keepOneVarFactors(1).Var.Format
+                    _parameters.KeepRowsCalcOneVarDataType = _keepOneVarFactors(1).Var.DataType
                     _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcOneVar, _reportColumnsPerPage)
                 End If
                 _parameters.KeepRowsCalcOneVal = CStr(PanelObjects(218).V(0))
             End If
             If _parameters.CalcRows.Method = CalcMethodType.RemoveOneRowType Then  'remove row value
                 _parameters.RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, PanelObjects(219).V(0))
-                ReDim _responseFactors(1)
-                ProcDataHelpers.InitializeFactors(PanelObjects(219).V(0), 0, 0, _anchorIndex, _responseFactors)
+                ReDim _removeOneVarFactors(1)
+                ProcDataHelpers.InitializeFactors(PanelObjects(219).V(0), 0, 0, _removeOneVarCount, _removeOneVarFactors)
                 _removeOneLastRow = 0
 
-                If _anchorIndex > 0 Then
-                    _parameters.RemoveRowsCalcOneVar = _responseFactors(1).Var.VarNo
-                    _parameters.RemoveRowsCalcOneVarFormat = _responseFactors(1).Var.Format
-                    _parameters.RemoveRowsCalcOneVarDataType = _responseFactors(1).Var.DataType
+                If _removeOneVarCount > 0 Then
+                    _parameters.RemoveRowsCalcOneVar = _removeOneVarFactors(1).Var.VarNo
+                    _parameters.RemoveRowsCalcOneVarFormat = _removeOneVarFactors(1).Var.Format
+                    _parameters.RemoveRowsCalcOneVarDataType = _removeOneVarFactors(1).Var.DataType
                     _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcOneVar, _reportColumnsPerPage)
                 End If
                 _parameters.RemoveRowsCalcOneVal = CStr(PanelObjects(220).V(0))
@@ -139,13 +139,13 @@ Partial Friend NotInheritable Class ChartNotesWriter
                     Case CalcMethodType.KeepOneRowType
                         _parameters.CalcRows.RowKeepMethod = CalcRowSpecType.keeponevariable
                         'create extra message in text
-                        _dataFilePath = StringTable.ReadString(946769) & _covariateFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(
-                            _parameters.KeepRowsCalcOneVal, _covariateFactors(1)
+                        _dataFilePath = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(
+                            _parameters.KeepRowsCalcOneVal, _keepOneVarFactors(1)
                         )
                     Case CalcMethodType.RemoveOneRowType
                         _parameters.CalcRows.RowKeepMethod = CalcRowSpecType.keeponevariable
-                        _dataFilePath = StringTable.ReadString(946769) & _responseFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(
-                            _parameters.RemoveRowsCalcOneVal, _responseFactors(1)
+                        _dataFilePath = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(
+                            _parameters.RemoveRowsCalcOneVal, _removeOneVarFactors(1)
                         )
                 End Select
             Else
@@ -165,13 +165,13 @@ Partial Friend NotInheritable Class ChartNotesWriter
                                     & PanelObjects(163).V(0) _
                                     & StringTable.ReadString(946911)
                     Case CalcMethodType.KeepOneRowType
-                        _dataFilePath = StringTable.ReadString(946769) & _covariateFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(
-                            _parameters.KeepRowsCalcOneVal, _covariateFactors(1)
+                        _dataFilePath = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(
+                            _parameters.KeepRowsCalcOneVal, _keepOneVarFactors(1)
                         )
 
                     Case CalcMethodType.RemoveOneRowType
-                        _dataFilePath = StringTable.ReadString(946769) & _responseFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(
-                            _parameters.RemoveRowsCalcOneVal, _responseFactors(1)
+                        _dataFilePath = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(
+                            _parameters.RemoveRowsCalcOneVal, _removeOneVarFactors(1)
                         )
 
                 End Select
@@ -182,14 +182,14 @@ Partial Friend NotInheritable Class ChartNotesWriter
             _parameters.CalcRows.RowKeepMethod = CInt(PanelObjects(241).V(0))
             If _parameters.StagesSpecType = ZENDEZO.Enums._QCStagesSpecType.Var Then
                 _parameters.StageVar = SpecParser.ParseSingleIndex(0, PanelObjects(227).V(0))
-                ReDim _blockFactors(1)
-                ProcDataHelpers.InitializeFactors(PanelObjects(227).V(0), 0, 0, _startIndex, _blockFactors)
+                ReDim _stageVarFactors(1)
+                ProcDataHelpers.InitializeFactors(PanelObjects(227).V(0), 0, 0, _stageVarCount, _stageVarFactors)
                 _stageLastRow = 0
 
-                If _startIndex > 0 Then
-                    _parameters.StageVar = _blockFactors(1).Var.VarNo
-                    _parameters.StageVarFormat = _blockFactors(1).Var.Format
-                    _parameters.StageVarDataType = _blockFactors(1).Var.DataType
+                If _stageVarCount > 0 Then
+                    _parameters.StageVar = _stageVarFactors(1).Var.VarNo
+                    _parameters.StageVarFormat = _stageVarFactors(1).Var.Format
+                    _parameters.StageVarDataType = _stageVarFactors(1).Var.DataType
                     _stageLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.StageVar, _reportColumnsPerPage)
                 End If
                 _parameters.CalcRows.Method = CalcMethodType.DefineStagesByVariable
@@ -200,36 +200,36 @@ Partial Friend NotInheritable Class ChartNotesWriter
             _dataFilePath = StringTable.ReadString(1018361)
             If _parameters.CalcRows.RowKeepMethod = CalcRowSpecType.keeponevariable Then
                 _parameters.KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, PanelObjects(242).V(0))
-                ReDim _columnFactors(1)
-                ProcDataHelpers.InitializeFactors(PanelObjects(242).V(0), 0, 0, _hiddenCount, _columnFactors)
+                ReDim _keepMultVarFactors(1)
+                ProcDataHelpers.InitializeFactors(PanelObjects(242).V(0), 0, 0, _keepMultVarCount, _keepMultVarFactors)
                 _keepMultLastRow = 0
 
-                If _hiddenCount > 0 Then
-                    _parameters.KeepRowsCalcMultVar = _columnFactors(1).Var.VarNo
-                    _parameters.KeepRowsCalcMultVarFormat = _columnFactors(1).Var.Format
-                    _parameters.KeepRowsCalcMultVarDataType = _columnFactors(1).Var.DataType
+                If _keepMultVarCount > 0 Then
+                    _parameters.KeepRowsCalcMultVar = _keepMultVarFactors(1).Var.VarNo
+                    _parameters.KeepRowsCalcMultVarFormat = _keepMultVarFactors(1).Var.Format
+                    _parameters.KeepRowsCalcMultVarDataType = _keepMultVarFactors(1).Var.DataType
                     _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcMultVar, _reportColumnsPerPage)
                 End If
                 _parameters.KeepRowsCalcMultVal = CStr(PanelObjects(243).V(0))
-                _dataFilePath = StringTable.ReadString(946769) & _columnFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(
-                    _parameters.KeepRowsCalcMultVal, _columnFactors(1)
+                _dataFilePath = StringTable.ReadString(946769) & _keepMultVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(
+                    _parameters.KeepRowsCalcMultVal, _keepMultVarFactors(1)
                 )
             End If
             If _parameters.CalcRows.RowKeepMethod = CalcRowSpecType.RemoveVariable Then  'remove row value
                 _parameters.RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, PanelObjects(244).V(0))
-                ReDim _weightFactors(1)
-                ProcDataHelpers.InitializeFactors(PanelObjects(244).V(0), 0, 0, _visibleCount, _weightFactors)
+                ReDim _removeMultVarFactors(1)
+                ProcDataHelpers.InitializeFactors(PanelObjects(244).V(0), 0, 0, _removeMultVarCount, _removeMultVarFactors)
                 _removeMultLastRow = 0
 
-                If _visibleCount > 0 Then
-                    _parameters.RemoveRowsCalcMultVar = _weightFactors(1).Var.VarNo
-                    _parameters.RemoveRowsCalcMultVarFormat = _weightFactors(1).Var.Format
-                    _parameters.RemoveRowsCalcMultVarDataType = _weightFactors(1).Var.DataType
+                If _removeMultVarCount > 0 Then
+                    _parameters.RemoveRowsCalcMultVar = _removeMultVarFactors(1).Var.VarNo
+                    _parameters.RemoveRowsCalcMultVarFormat = _removeMultVarFactors(1).Var.Format
+                    _parameters.RemoveRowsCalcMultVarDataType = _removeMultVarFactors(1).Var.DataType
                     _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcMultVar, _reportColumnsPerPage)
                 End If
                 _parameters.RemoveRowsCalcMultVal = CStr(PanelObjects(245).V(0))
-                _dataFilePath = StringTable.ReadString(946769) & _weightFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(
-                    _parameters.RemoveRowsCalcMultVal, _weightFactors(1)
+                _dataFilePath = StringTable.ReadString(946769) & _removeMultVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(
+                    _parameters.RemoveRowsCalcMultVal, _removeMultVarFactors(1)
                 )
             End If
         End If
@@ -352,23 +352,23 @@ Partial Friend NotInheritable Class ChartNotesWriter
         _reportColumnsPerPage = ProcDataHelpers.GetNonEmptyRowCount()
         ' / store label col and decimal places
         _parameters.LabelVar = SpecParser.ParseSingleIndex(0, PanelObjects(2).V(0))
-        ReDim _primaryFactors(1)
-        ProcDataHelpers.InitializeFactors(PanelObjects(2).V(0), 0, 0, _retryCount, _primaryFactors)
+        ReDim _labelVarFactors(1)
+        ProcDataHelpers.InitializeFactors(PanelObjects(2).V(0), 0, 0, _labelVarCount, _labelVarFactors)
         _printFontSize = 0
-        If _retryCount > 0 Then
-            _parameters.LabelVar = _primaryFactors(1).Var.VarNo
-            _parameters.LabelVarFormat = _primaryFactors(1).Var.Format
+        If _labelVarCount > 0 Then
+            _parameters.LabelVar = _labelVarFactors(1).Var.VarNo
+            _parameters.LabelVarFormat = _labelVarFactors(1).Var.Format
             _printFontSize = ProcDataHelpers.FindLastFilledRow(_parameters.LabelVar, _reportColumnsPerPage)
         End If
 
         _parameters.PointLabelVar = SpecParser.ParseSingleIndex(0, PanelObjects(228).V(0))
-        ReDim _interactionFactors(1)
-        ProcDataHelpers.InitializeFactors(PanelObjects(228).V(0), 0, 0, _stepWindow, _interactionFactors)
+        ReDim _pointLabelVarFactors(1)
+        ProcDataHelpers.InitializeFactors(PanelObjects(228).V(0), 0, 0, _pointLabelVarCount, _pointLabelVarFactors)
         _pointLabelLastRow = 0
-        If _stepWindow > 0 Then
-            _parameters.PointLabelVar = _interactionFactors(1).Var.VarNo
-            _parameters.PointLabelVarFormat = _interactionFactors(1).Var.Format
-            _parameters.PointLabelVarDataType = _interactionFactors(1).Var.DataType
+        If _pointLabelVarCount > 0 Then
+            _parameters.PointLabelVar = _pointLabelVarFactors(1).Var.VarNo
+            _parameters.PointLabelVarFormat = _pointLabelVarFactors(1).Var.Format
+            _parameters.PointLabelVarDataType = _pointLabelVarFactors(1).Var.DataType
             _pointLabelLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.PointLabelVar, _reportColumnsPerPage)
         End If
 
@@ -401,7 +401,7 @@ Partial Friend NotInheritable Class ChartNotesWriter
             LabelIndex = _parameters.NumVars + 1
             _auxiliaryIndex = LabelIndex
             ReDim Preserve _factorLevels(LabelIndex)
-            _factorLevels(LabelIndex) = _primaryFactors(1)
+            _factorLevels(LabelIndex) = _labelVarFactors(1)
         Else
             LabelIndex = _parameters.NumVars
         End If
@@ -413,7 +413,7 @@ Partial Friend NotInheritable Class ChartNotesWriter
             LabelIndex = _parameters.NumVars + 2
             _auxiliaryTotal = LabelIndex
             ReDim Preserve _factorLevels(LabelIndex)
-            _factorLevels(LabelIndex) = _interactionFactors(1)
+            _factorLevels(LabelIndex) = _pointLabelVarFactors(1)
         End If
 
         ' Slot 0 holds the header text. Slots 1..LabelIndex hold one display name per factor or
@@ -543,26 +543,26 @@ Partial Friend NotInheritable Class ChartNotesWriter
             '/ stage all but subsequent stages
             If _parameters.CalcRows.Method = CalcMethodType.KeepOneRowType Then
                 _parameters.KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, PanelObjects(221).V(0))
-                ReDim _covariateFactors(1)
-                ProcDataHelpers.InitializeFactors(PanelObjects(221).V(0), 0, 0, _cursorIndex, _covariateFactors)
+                ReDim _keepOneVarFactors(1)
+                ProcDataHelpers.InitializeFactors(PanelObjects(221).V(0), 0, 0, _keepOneVarCount, _keepOneVarFactors)
                 _keepOneLastRow = 0
-                If _cursorIndex > 0 Then
-                    _parameters.KeepRowsCalcOneVar = _covariateFactors(1).Var.VarNo
-                    _parameters.KeepRowsCalcOneVarFormat = _covariateFactors(1).Var.Format
-                    _parameters.KeepRowsCalcOneVarDataType = _covariateFactors(1).Var.DataType
+                If _keepOneVarCount > 0 Then
+                    _parameters.KeepRowsCalcOneVar = _keepOneVarFactors(1).Var.VarNo
+                    _parameters.KeepRowsCalcOneVarFormat = _keepOneVarFactors(1).Var.Format
+                    _parameters.KeepRowsCalcOneVarDataType = _keepOneVarFactors(1).Var.DataType
                     _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcOneVar, _reportColumnsPerPage)
                 End If
                 _parameters.KeepRowsCalcOneVal = CStr(PanelObjects(222).V(0))
             End If
             If _parameters.CalcRows.Method = CalcMethodType.RemoveOneRowType Then  'remove row value
                 _parameters.RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, PanelObjects(223).V(0))
-                ReDim _responseFactors(1)
-                ProcDataHelpers.InitializeFactors(PanelObjects(223).V(0), 0, 0, _anchorIndex, _responseFactors)
+                ReDim _removeOneVarFactors(1)
+                ProcDataHelpers.InitializeFactors(PanelObjects(223).V(0), 0, 0, _removeOneVarCount, _removeOneVarFactors)
                 _removeOneLastRow = 0
-                If _anchorIndex > 0 Then
-                    _parameters.RemoveRowsCalcOneVar = _responseFactors(1).Var.VarNo
-                    _parameters.RemoveRowsCalcOneVarFormat = _responseFactors(1).Var.Format
-                    _parameters.RemoveRowsCalcOneVarDataType = _responseFactors(1).Var.DataType
+                If _removeOneVarCount > 0 Then
+                    _parameters.RemoveRowsCalcOneVar = _removeOneVarFactors(1).Var.VarNo
+                    _parameters.RemoveRowsCalcOneVarFormat = _removeOneVarFactors(1).Var.Format
+                    _parameters.RemoveRowsCalcOneVarDataType = _removeOneVarFactors(1).Var.DataType
                     _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcOneVar, _reportColumnsPerPage)
                 End If
                 _parameters.RemoveRowsCalcOneVal = CStr(PanelObjects(224).V(0))
@@ -572,13 +572,13 @@ Partial Friend NotInheritable Class ChartNotesWriter
                     Case CalcMethodType.AllRows, CalcMethodType.DesignRowRange, CalcMethodType.SpecChartRowsConstant, CalcMethodType.SpecChartRowsFromAllRows
                     Case CalcMethodType.KeepOneRowType
                         _parameters.CalcRows.RowKeepMethod = CalcRowSpecType.keeponevariable
-                        _dataFilePath = StringTable.ReadString(946769) & _covariateFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(
-                            _parameters.KeepRowsCalcOneVal, _covariateFactors(1)
+                        _dataFilePath = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(
+                            _parameters.KeepRowsCalcOneVal, _keepOneVarFactors(1)
                         )
                     Case CalcMethodType.RemoveOneRowType
                         _parameters.CalcRows.RowKeepMethod = CalcRowSpecType.keeponevariable
-                        _dataFilePath = StringTable.ReadString(946769) & _responseFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(
-                            _parameters.RemoveRowsCalcOneVal, _responseFactors(1)
+                        _dataFilePath = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(
+                            _parameters.RemoveRowsCalcOneVal, _removeOneVarFactors(1)
                         )
                 End Select
             Else
@@ -598,12 +598,12 @@ Partial Friend NotInheritable Class ChartNotesWriter
                                     & PanelObjects(164).V(0) _
                                     & StringTable.ReadString(946911)
                     Case CalcMethodType.KeepOneRowType
-                        _dataFilePath = StringTable.ReadString(946769) & _covariateFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(
-                            _parameters.KeepRowsCalcOneVal, _covariateFactors(1)
+                        _dataFilePath = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(
+                            _parameters.KeepRowsCalcOneVal, _keepOneVarFactors(1)
                         )
                     Case CalcMethodType.RemoveOneRowType
-                        _dataFilePath = StringTable.ReadString(946769) & _responseFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(
-                            _parameters.RemoveRowsCalcOneVal, _responseFactors(1)
+                        _dataFilePath = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(
+                            _parameters.RemoveRowsCalcOneVal, _removeOneVarFactors(1)
                         )
                 End Select
             End If
@@ -611,13 +611,13 @@ Partial Friend NotInheritable Class ChartNotesWriter
             _parameters.CalcRows.RowKeepMethod = CInt(PanelObjects(246).V(0))
             If _parameters.StagesSpecType = ZENDEZO.Enums._QCStagesSpecType.Var Then
                 _parameters.StageVar = SpecParser.ParseSingleIndex(0, PanelObjects(227).V(0))
-                ReDim _blockFactors(1)
-                ProcDataHelpers.InitializeFactors(PanelObjects(227).V(0), 0, 0, _startIndex, _blockFactors)
+                ReDim _stageVarFactors(1)
+                ProcDataHelpers.InitializeFactors(PanelObjects(227).V(0), 0, 0, _stageVarCount, _stageVarFactors)
                 _stageLastRow = 0
-                If _startIndex > 0 Then
-                    _parameters.StageVar = _blockFactors(1).Var.VarNo
-                    _parameters.StageVarFormat = _blockFactors(1).Var.Format
-                    _parameters.StageVarDataType = _blockFactors(1).Var.DataType
+                If _stageVarCount > 0 Then
+                    _parameters.StageVar = _stageVarFactors(1).Var.VarNo
+                    _parameters.StageVarFormat = _stageVarFactors(1).Var.Format
+                    _parameters.StageVarDataType = _stageVarFactors(1).Var.DataType
                     _stageLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.StageVar, _reportColumnsPerPage)
                 End If
                 _parameters.CalcRows.Method = CalcMethodType.DefineStagesByVariable
@@ -627,34 +627,34 @@ Partial Friend NotInheritable Class ChartNotesWriter
             _dataFilePath = StringTable.ReadString(1018361)
             If _parameters.CalcRows.RowKeepMethod = CalcRowSpecType.keeponevariable Then
                 _parameters.KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, PanelObjects(247).V(0))
-                ReDim _columnFactors(1)
-                ProcDataHelpers.InitializeFactors(PanelObjects(247).V(0), 0, 0, _hiddenCount, _columnFactors)
+                ReDim _keepMultVarFactors(1)
+                ProcDataHelpers.InitializeFactors(PanelObjects(247).V(0), 0, 0, _keepMultVarCount, _keepMultVarFactors)
                 _keepMultLastRow = 0
-                If _hiddenCount > 0 Then
-                    _parameters.KeepRowsCalcMultVar = _columnFactors(1).Var.VarNo
-                    _parameters.KeepRowsCalcMultVarFormat = _columnFactors(1).Var.Format
-                    _parameters.KeepRowsCalcMultVarDataType = _columnFactors(1).Var.DataType
+                If _keepMultVarCount > 0 Then
+                    _parameters.KeepRowsCalcMultVar = _keepMultVarFactors(1).Var.VarNo
+                    _parameters.KeepRowsCalcMultVarFormat = _keepMultVarFactors(1).Var.Format
+                    _parameters.KeepRowsCalcMultVarDataType = _keepMultVarFactors(1).Var.DataType
                     _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcMultVar, _reportColumnsPerPage)
                 End If
                 _parameters.KeepRowsCalcMultVal = CStr(PanelObjects(248).V(0))
-                _dataFilePath = StringTable.ReadString(946769) & _columnFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(
-                    _parameters.KeepRowsCalcMultVal, _columnFactors(1)
+                _dataFilePath = StringTable.ReadString(946769) & _keepMultVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(
+                    _parameters.KeepRowsCalcMultVal, _keepMultVarFactors(1)
                 )
             End If
             If _parameters.CalcRows.RowKeepMethod = CalcRowSpecType.RemoveVariable Then  'remove row value
                 _parameters.RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, PanelObjects(249).V(0))
-                ReDim _weightFactors(1)
-                ProcDataHelpers.InitializeFactors(PanelObjects(249).V(0), 0, 0, _visibleCount, _weightFactors)
+                ReDim _removeMultVarFactors(1)
+                ProcDataHelpers.InitializeFactors(PanelObjects(249).V(0), 0, 0, _removeMultVarCount, _removeMultVarFactors)
                 _removeMultLastRow = 0
-                If _visibleCount > 0 Then
-                    _parameters.RemoveRowsCalcMultVar = _weightFactors(1).Var.VarNo
-                    _parameters.RemoveRowsCalcMultVarFormat = _weightFactors(1).Var.Format
-                    _parameters.RemoveRowsCalcMultVarDataType = _weightFactors(1).Var.DataType
+                If _removeMultVarCount > 0 Then
+                    _parameters.RemoveRowsCalcMultVar = _removeMultVarFactors(1).Var.VarNo
+                    _parameters.RemoveRowsCalcMultVarFormat = _removeMultVarFactors(1).Var.Format
+                    _parameters.RemoveRowsCalcMultVarDataType = _removeMultVarFactors(1).Var.DataType
                     _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcMultVar, _reportColumnsPerPage)
                 End If
                 _parameters.RemoveRowsCalcMultVal = CStr(PanelObjects(250).V(0))
-                _dataFilePath = StringTable.ReadString(946769) & _weightFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(
-                    _parameters.RemoveRowsCalcMultVal, _weightFactors(1)
+                _dataFilePath = StringTable.ReadString(946769) & _removeMultVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(
+                    _parameters.RemoveRowsCalcMultVal, _removeMultVarFactors(1)
                 )
             End If
         End If

@@ -98,18 +98,18 @@ Partial Friend NotInheritable Class ChartNotesWriter
 	Dim _legendFontSize As Integer
 	Dim _tickLength As Double
 	Dim _gridSpacing As Double
-	Dim _primaryFactors() As Factors.FactorType
-	Dim _secondaryFactors() As Factors.FactorType
-	Dim _tertiaryFactors() As Factors.FactorType
-	Dim _interactionFactors() As Factors.FactorType
-	Dim _blockFactors() As Factors.FactorType
+	Dim _labelVarFactors() As Factors.FactorType
+	Dim _respVarFactors() As Factors.FactorType
+	Dim _subgroupVarFactors() As Factors.FactorType
+	Dim _pointLabelVarFactors() As Factors.FactorType
+	Dim _stageVarFactors() As Factors.FactorType
 	Dim _nestedFactors() As Factors.FactorType
-	Dim _covariateFactors() As Factors.FactorType
-	Dim _responseFactors() As Factors.FactorType
+	Dim _keepOneVarFactors() As Factors.FactorType
+	Dim _removeOneVarFactors() As Factors.FactorType
 	Dim _groupingFactors() As Factors.FactorType
 	Dim _rowFactors() As Factors.FactorType
-	Dim _columnFactors() As Factors.FactorType
-	Dim _weightFactors() As Factors.FactorType
+	Dim _keepMultVarFactors() As Factors.FactorType
+	Dim _removeMultVarFactors() As Factors.FactorType
 	Dim _errorFactors() As Factors.FactorType
 	Dim _levelFactors() As Factors.FactorType
 	Dim _trendSlope As Double
@@ -155,24 +155,24 @@ Partial Friend NotInheritable Class ChartNotesWriter
 	Dim _cumulativeValues() As Double
 	Dim SeriesIndex As Integer
 	Dim _groupCount As Integer
-	Dim _retryCount As Integer
+	Dim _labelVarCount As Integer
 	Dim _timeoutMillis As Integer
 	Dim _pollInterval As Integer
 	Dim _bufferSize As Integer
 	Dim _chunkSize As Integer
 	Dim _queueLength As Integer
 	Dim _lookbackCount As Integer
-	Dim _lookaheadCount As Integer
-	Dim _windowSize As Integer
-	Dim _stepWindow As Integer
-	Dim _startIndex As Integer
+	Dim _respVarCount As Integer
+	Dim _subgroupVarCount As Integer
+	Dim _pointLabelVarCount As Integer
+	Dim _stageVarCount As Integer
 	Dim _endIndex As Integer
-	Dim _cursorIndex As Integer
-	Dim _anchorIndex As Integer
+	Dim _keepOneVarCount As Integer
+	Dim _removeOneVarCount As Integer
 	Dim _focusIndex As Integer
 	Dim _highlightCount As Integer
-	Dim _hiddenCount As Integer
-	Dim _visibleCount As Integer
+	Dim _keepMultVarCount As Integer
+	Dim _removeMultVarCount As Integer
 	Dim _selectedIndex As Integer
 	Dim _lastIndex As Integer
 	Dim _isDirty As Boolean

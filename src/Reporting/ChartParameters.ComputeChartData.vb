@@ -375,7 +375,7 @@ Namespace Reporting
                                 If _chartParams.LabelVar > 0 Then
                                     DefaultLabel = CStr(MetaValues(_chartParams.LabelVar))
                                     If DefaultLabel > "" Then
-                                        SeriesNames(_chartParams.obscount) = ProcDataHelpers.FormatValue(DefaultLabel, FactorsPrimary(1))
+                                        SeriesNames(_chartParams.obscount) = ProcDataHelpers.FormatValue(DefaultLabel, LabelVarFactors(1))
                                     Else
                                         SeriesNames(_chartParams.obscount) = Format(Priority, "")
                                     End If
@@ -386,7 +386,7 @@ Namespace Reporting
                                 If _chartParams.PointLabelVar > 0 Then
                                     DefaultLabel = CStr(MetaValues(_chartParams.PointLabelVar))
                                     If DefaultLabel > "" Then
-                                        CategoryNames(_chartParams.obscount) = ProcDataHelpers.FormatValue(DefaultLabel, FactorsRow(1))
+                                        CategoryNames(_chartParams.obscount) = ProcDataHelpers.FormatValue(DefaultLabel, PointLabelVarFactors(1))
                                     Else
                                         CategoryNames(_chartParams.obscount) = ""
                                     End If

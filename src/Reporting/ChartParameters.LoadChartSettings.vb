@@ -67,26 +67,26 @@ Partial Friend NotInheritable Class ChartParameters
 
 		If _chartParams.InputType = 0 Then
 			_chartParams.RespVar = SpecParser.ParseSingleIndex(0, PanelObjects(208).V(0))
-			ReDim FactorsSecondary(1)
-			Call ProcDataHelpers.InitializeFactors(PanelObjects(208).V(0), 0, 0, NodeCount, FactorsSecondary)
+			ReDim RespVarFactors(1)
+			Call ProcDataHelpers.InitializeFactors(PanelObjects(208).V(0), 0, 0, RespVarCount, RespVarFactors)
 			RespLastRow = 0
-			If NodeCount > 0 Then
-				_chartParams.RespVar = FactorsSecondary(1).Var.VarNo
-				_chartParams.RespVarFormat = FactorsSecondary(1).Var.Format
-				_chartParams.RespVarDataType = FactorsSecondary(1).Var.DataType
+			If RespVarCount > 0 Then
+				_chartParams.RespVar = RespVarFactors(1).Var.VarNo
+				_chartParams.RespVarFormat = RespVarFactors(1).Var.Format
+				_chartParams.RespVarDataType = RespVarFactors(1).Var.DataType
 				RespLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RespVar, RepeatCount)
-				Caption = FactorsSecondary(1).VarNameLabel
+				Caption = RespVarFactors(1).VarNameLabel
 			End If
 			_chartParams.SubgroupType = 1
 			If _chartParams.SubgroupType = 0 Then
 				_chartParams.SubgroupVar = SpecParser.ParseSingleIndex(0, PanelObjects(209).V(0))
-				ReDim FactorsTertiary(1)
-				Call ProcDataHelpers.InitializeFactors(PanelObjects(209).V(0), 0, 0, LeafCount, FactorsTertiary)
+				ReDim SubgroupVarFactors(1)
+				Call ProcDataHelpers.InitializeFactors(PanelObjects(209).V(0), 0, 0, SubgroupVarCount, SubgroupVarFactors)
 				SubgroupLastRow = 0
-				If LeafCount > 0 Then
-					_chartParams.SubgroupVar = FactorsTertiary(1).Var.VarNo
-					_chartParams.SubgroupVarFormat = FactorsTertiary(1).Var.Format
-					_chartParams.SubgroupVarDataType = FactorsTertiary(1).Var.DataType
+				If SubgroupVarCount > 0 Then
+					_chartParams.SubgroupVar = SubgroupVarFactors(1).Var.VarNo
+					_chartParams.SubgroupVarFormat = SubgroupVarFactors(1).Var.Format
+					_chartParams.SubgroupVarDataType = SubgroupVarFactors(1).Var.DataType
 					SubgroupLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.SubgroupVar, RepeatCount)
 				End If
 			Else
@@ -99,13 +99,13 @@ Partial Friend NotInheritable Class ChartParameters
 		If _chartParams.StageType = 0 Then
 			If _chartParams.CalcRows.Method = 4 Then
 				_chartParams.KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, PanelObjects(217).V(0))
-				ReDim FactorsGroup(1)
-				Call ProcDataHelpers.InitializeFactors(PanelObjects(217).V(0), 0, 0, SiblingIndex, FactorsGroup)
+				ReDim KeepOneVarFactors(1)
+				Call ProcDataHelpers.InitializeFactors(PanelObjects(217).V(0), 0, 0, KeepOneVarCount, KeepOneVarFactors)
 				KeepOneLastRow = 0
-				If SiblingIndex > 0 Then
-					_chartParams.KeepRowsCalcOneVar = FactorsGroup(1).Var.VarNo
-					_chartParams.KeepRowsCalcOneVarFormat = FactorsGroup(1).Var.Format
-					_chartParams.KeepRowsCalcOneVarDataType = FactorsGroup(1).Var.DataType
+				If KeepOneVarCount > 0 Then
+					_chartParams.KeepRowsCalcOneVar = KeepOneVarFactors(1).Var.VarNo
+					_chartParams.KeepRowsCalcOneVarFormat = KeepOneVarFactors(1).Var.Format
+					_chartParams.KeepRowsCalcOneVarDataType = KeepOneVarFactors(1).Var.DataType
 					KeepOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, RepeatCount)
 				End If
 				_chartParams.KeepRowsCalcOneVal = PanelObjects(218).V(0)
@@ -113,13 +113,13 @@ Partial Friend NotInheritable Class ChartParameters
 
 			If _chartParams.CalcRows.Method = 5 Then
 				_chartParams.RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, PanelObjects(219).V(0))
-				ReDim FactorsBlock(1)
-				Call ProcDataHelpers.InitializeFactors(PanelObjects(219).V(0), 0, 0, RootIndex, FactorsBlock)
+				ReDim RemoveOneVarFactors(1)
+				Call ProcDataHelpers.InitializeFactors(PanelObjects(219).V(0), 0, 0, RemoveOneVarCount, RemoveOneVarFactors)
 				RemoveOneLastRow = 0
-				If RootIndex > 0 Then
-					_chartParams.RemoveRowsCalcOneVar = FactorsBlock(1).Var.VarNo
-					_chartParams.RemoveRowsCalcOneVarFormat = FactorsBlock(1).Var.Format
-					_chartParams.RemoveRowsCalcOneVarDataType = FactorsBlock(1).Var.DataType
+				If RemoveOneVarCount > 0 Then
+					_chartParams.RemoveRowsCalcOneVar = RemoveOneVarFactors(1).Var.VarNo
+					_chartParams.RemoveRowsCalcOneVarFormat = RemoveOneVarFactors(1).Var.Format
+					_chartParams.RemoveRowsCalcOneVarDataType = RemoveOneVarFactors(1).Var.DataType
 					RemoveOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, RepeatCount)
 				End If
 				_chartParams.RemoveRowsCalcOneVal = PanelObjects(220).V(0)
@@ -134,12 +134,12 @@ Partial Friend NotInheritable Class ChartParameters
 					Case 3 'last n, consec, do nothing
 					Case 4 'first n , notconsec
 						_chartParams.CalcRows.RowKeepMethod = 1
-						' FactorsGroup and FactorsBlock were sized and filled above under the same
+						' KeepOneVarFactors and RemoveOneVarFactors were sized and filled above under the same
 						' Method test, so index 1 exists here even when no variable was found.
-						OutputPath = StringTable.ReadString(946769) + FactorsGroup(1).VarNameLabel + StringTable.ReadString(946784) + ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, FactorsGroup(1))
+						OutputPath = StringTable.ReadString(946769) + KeepOneVarFactors(1).VarNameLabel + StringTable.ReadString(946784) + ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, KeepOneVarFactors(1))
 					Case 5 'last n, not consec
 						_chartParams.CalcRows.RowKeepMethod = 1
-						OutputPath = StringTable.ReadString(946769) + FactorsBlock(1).VarNameLabel + StringTable.ReadString(946801) + ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, FactorsBlock(1))
+						OutputPath = StringTable.ReadString(946769) + RemoveOneVarFactors(1).VarNameLabel + StringTable.ReadString(946801) + ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, RemoveOneVarFactors(1))
 
 				End Select
 			Else
@@ -153,9 +153,9 @@ Partial Friend NotInheritable Class ChartParameters
 					Case 3
 						OutputPath = StringTable.ReadString(1149846) & PanelObjects(163).V(0) & StringTable.ReadString(946911)
 					Case 4
-						OutputPath = StringTable.ReadString(946769) + FactorsGroup(1).VarNameLabel + StringTable.ReadString(946784) + ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, FactorsGroup(1))
+						OutputPath = StringTable.ReadString(946769) + KeepOneVarFactors(1).VarNameLabel + StringTable.ReadString(946784) + ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, KeepOneVarFactors(1))
 					Case 5
-						OutputPath = StringTable.ReadString(946769) + FactorsBlock(1).VarNameLabel + StringTable.ReadString(946801) + ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, FactorsBlock(1))
+						OutputPath = StringTable.ReadString(946769) + RemoveOneVarFactors(1).VarNameLabel + StringTable.ReadString(946801) + ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, RemoveOneVarFactors(1))
 				End Select
 			End If
 		Else
@@ -164,13 +164,13 @@ Partial Friend NotInheritable Class ChartParameters
 			_chartParams.CalcRows.RowKeepMethod = PanelObjects(241).V(0)
 			If _chartParams.StagesSpecType = 0 Then
 				_chartParams.StageVar = SpecParser.ParseSingleIndex(0, PanelObjects(227).V(0))
-				ReDim FactorsColumn(1)
-				Call ProcDataHelpers.InitializeFactors(PanelObjects(227).V(0), 0, 0, ChildIndex, FactorsColumn)
+				ReDim StageVarFactors(1)
+				Call ProcDataHelpers.InitializeFactors(PanelObjects(227).V(0), 0, 0, StageVarCount, StageVarFactors)
 				StageLastRow = 0
-				If ChildIndex > 0 Then
-					_chartParams.StageVar = FactorsColumn(1).Var.VarNo
-					_chartParams.StageVarFormat = FactorsColumn(1).Var.Format
-					_chartParams.StageVarDataType = FactorsColumn(1).Var.DataType
+				If StageVarCount > 0 Then
+					_chartParams.StageVar = StageVarFactors(1).Var.VarNo
+					_chartParams.StageVarFormat = StageVarFactors(1).Var.Format
+					_chartParams.StageVarDataType = StageVarFactors(1).Var.DataType
 					StageLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, RepeatCount)
 				End If
 				' Stages replace the panel's row Method with 7 (stage variable) or 6, so the
@@ -185,32 +185,32 @@ Partial Friend NotInheritable Class ChartParameters
 
 			If _chartParams.CalcRows.RowKeepMethod = 1 Then
 				_chartParams.KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, PanelObjects(242).V(0))
-				ReDim FactorsLevel(1)
-				Call ProcDataHelpers.InitializeFactors(PanelObjects(242).V(0), 0, 0, StepCount, FactorsLevel)
+				ReDim KeepMultVarFactors(1)
+				Call ProcDataHelpers.InitializeFactors(PanelObjects(242).V(0), 0, 0, KeepMultVarCount, KeepMultVarFactors)
 				KeepMultLastRow = 0
-				If StepCount > 0 Then
-					_chartParams.KeepRowsCalcMultVar = FactorsLevel(1).Var.VarNo
-					_chartParams.KeepRowsCalcMultVarFormat = FactorsLevel(1).Var.Format
-					_chartParams.KeepRowsCalcMultVarDataType = FactorsLevel(1).Var.DataType
+				If KeepMultVarCount > 0 Then
+					_chartParams.KeepRowsCalcMultVar = KeepMultVarFactors(1).Var.VarNo
+					_chartParams.KeepRowsCalcMultVarFormat = KeepMultVarFactors(1).Var.Format
+					_chartParams.KeepRowsCalcMultVarDataType = KeepMultVarFactors(1).Var.DataType
 					KeepMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, RepeatCount)
 				End If
 				_chartParams.KeepRowsCalcMultVal = PanelObjects(243).V(0)
-				OutputPath = StringTable.ReadString(946769) + FactorsLevel(1).VarNameLabel + StringTable.ReadString(946784) + ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcMultVal, FactorsLevel(1))
+				OutputPath = StringTable.ReadString(946769) + KeepMultVarFactors(1).VarNameLabel + StringTable.ReadString(946784) + ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcMultVal, KeepMultVarFactors(1))
 			End If
 
 			If _chartParams.CalcRows.RowKeepMethod = 2 Then
 				_chartParams.RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, PanelObjects(244).V(0))
-				ReDim FactorsSet(1)
-				Call ProcDataHelpers.InitializeFactors(PanelObjects(244).V(0), 0, 0, PassCount, FactorsSet)
+				ReDim RemoveMultVarFactors(1)
+				Call ProcDataHelpers.InitializeFactors(PanelObjects(244).V(0), 0, 0, RemoveMultVarCount, RemoveMultVarFactors)
 				RemoveMultLastRow = 0
-				If PassCount > 0 Then
-					_chartParams.RemoveRowsCalcMultVar = FactorsSet(1).Var.VarNo
-					_chartParams.RemoveRowsCalcMultVarFormat = FactorsSet(1).Var.Format
-					_chartParams.RemoveRowsCalcMultVarDataType = FactorsSet(1).Var.DataType
+				If RemoveMultVarCount > 0 Then
+					_chartParams.RemoveRowsCalcMultVar = RemoveMultVarFactors(1).Var.VarNo
+					_chartParams.RemoveRowsCalcMultVarFormat = RemoveMultVarFactors(1).Var.Format
+					_chartParams.RemoveRowsCalcMultVarDataType = RemoveMultVarFactors(1).Var.DataType
 					RemoveMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, RepeatCount)
 				End If
 				_chartParams.RemoveRowsCalcMultVal = PanelObjects(245).V(0)
-				OutputPath = StringTable.ReadString(946769) + FactorsSet(1).VarNameLabel + StringTable.ReadString(946801) + ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcMultVal, FactorsSet(1))
+				OutputPath = StringTable.ReadString(946769) + RemoveMultVarFactors(1).VarNameLabel + StringTable.ReadString(946801) + ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcMultVal, RemoveMultVarFactors(1))
 			End If
 		End If
 
@@ -321,22 +321,22 @@ Partial Friend NotInheritable Class ChartParameters
 		RepeatCount = ProcDataHelpers.GetNonEmptyRowCount
 
 		_chartParams.LabelVar = SpecParser.ParseSingleIndex(0, PanelObjects(2).V(0))
-		ReDim FactorsPrimary(1)
-		Call ProcDataHelpers.InitializeFactors(PanelObjects(2).V(0), 0, 0, GroupMode, FactorsPrimary)
+		ReDim LabelVarFactors(1)
+		Call ProcDataHelpers.InitializeFactors(PanelObjects(2).V(0), 0, 0, LabelVarCount, LabelVarFactors)
 		PrintWidth = 0
-		If GroupMode > 0 Then
-			_chartParams.LabelVar = FactorsPrimary(1).Var.VarNo
-			_chartParams.LabelVarFormat = FactorsPrimary(1).Var.Format
+		If LabelVarCount > 0 Then
+			_chartParams.LabelVar = LabelVarFactors(1).Var.VarNo
+			_chartParams.LabelVarFormat = LabelVarFactors(1).Var.Format
 			PrintWidth = ProcDataHelpers.FindLastFilledRow(_chartParams.LabelVar, RepeatCount)
 		End If
 		_chartParams.PointLabelVar = SpecParser.ParseSingleIndex(0, PanelObjects(228).V(0))
-		ReDim FactorsRow(1)
-		Call ProcDataHelpers.InitializeFactors(PanelObjects(228).V(0), 0, 0, BranchCount, FactorsRow)
+		ReDim PointLabelVarFactors(1)
+		Call ProcDataHelpers.InitializeFactors(PanelObjects(228).V(0), 0, 0, PointLabelVarCount, PointLabelVarFactors)
 		PointLabelLastRow = 0
-		If BranchCount > 0 Then
-			_chartParams.PointLabelVar = FactorsRow(1).Var.VarNo
-			_chartParams.PointLabelVarFormat = FactorsRow(1).Var.Format
-			_chartParams.PointLabelVarDataType = FactorsRow(1).Var.DataType
+		If PointLabelVarCount > 0 Then
+			_chartParams.PointLabelVar = PointLabelVarFactors(1).Var.VarNo
+			_chartParams.PointLabelVarFormat = PointLabelVarFactors(1).Var.Format
+			_chartParams.PointLabelVarDataType = PointLabelVarFactors(1).Var.DataType
 			PointLabelLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.PointLabelVar, RepeatCount)
 		End If
 		If _chartParams.InputType = 1 Then
@@ -362,7 +362,7 @@ Partial Friend NotInheritable Class ChartParameters
 			FillCode = _chartParams.NumVars + 1
 			SlotIndex = FillCode
 			ReDim Preserve FactorsMain(FillCode)
-			FactorsMain(FillCode) = FactorsPrimary(1)
+			FactorsMain(FillCode) = LabelVarFactors(1)
 		Else
 			FillCode = _chartParams.NumVars
 		End If
@@ -373,7 +373,7 @@ Partial Friend NotInheritable Class ChartParameters
 			FillCode = FillCode + 1
 			MaxSlots = FillCode
 			ReDim Preserve FactorsMain(FillCode)
-			FactorsMain(FillCode) = FactorsRow(1)
+			FactorsMain(FillCode) = PointLabelVarFactors(1)
 		End If
 		' Index 0 holds the header text. Indexes 1 to FillCode follow the FactorsMain slots.
 		ReDim LabelTexts(FillCode)
@@ -477,13 +477,13 @@ Partial Friend NotInheritable Class ChartParameters
 
 			If _chartParams.CalcRows.Method = 4 Then
 				_chartParams.KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, PanelObjects(221).V(0))
-				ReDim FactorsGroup(1)
-				Call ProcDataHelpers.InitializeFactors(PanelObjects(221).V(0), 0, 0, SiblingIndex, FactorsGroup)
+				ReDim KeepOneVarFactors(1)
+				Call ProcDataHelpers.InitializeFactors(PanelObjects(221).V(0), 0, 0, KeepOneVarCount, KeepOneVarFactors)
 				KeepOneLastRow = 0
-				If SiblingIndex > 0 Then
-					_chartParams.KeepRowsCalcOneVar = FactorsGroup(1).Var.VarNo
-					_chartParams.KeepRowsCalcOneVarFormat = FactorsGroup(1).Var.Format
-					_chartParams.KeepRowsCalcOneVarDataType = FactorsGroup(1).Var.DataType
+				If KeepOneVarCount > 0 Then
+					_chartParams.KeepRowsCalcOneVar = KeepOneVarFactors(1).Var.VarNo
+					_chartParams.KeepRowsCalcOneVarFormat = KeepOneVarFactors(1).Var.Format
+					_chartParams.KeepRowsCalcOneVarDataType = KeepOneVarFactors(1).Var.DataType
 					KeepOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, RepeatCount)
 				End If
 				_chartParams.KeepRowsCalcOneVal = PanelObjects(222).V(0)
@@ -491,13 +491,13 @@ Partial Friend NotInheritable Class ChartParameters
 
 			If _chartParams.CalcRows.Method = 5 Then
 				_chartParams.RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, PanelObjects(223).V(0))
-				ReDim FactorsBlock(1)
-				Call ProcDataHelpers.InitializeFactors(PanelObjects(223).V(0), 0, 0, RootIndex, FactorsBlock)
+				ReDim RemoveOneVarFactors(1)
+				Call ProcDataHelpers.InitializeFactors(PanelObjects(223).V(0), 0, 0, RemoveOneVarCount, RemoveOneVarFactors)
 				RemoveOneLastRow = 0
-				If RootIndex > 0 Then
-					_chartParams.RemoveRowsCalcOneVar = FactorsBlock(1).Var.VarNo
-					_chartParams.RemoveRowsCalcOneVarFormat = FactorsBlock(1).Var.Format
-					_chartParams.RemoveRowsCalcOneVarDataType = FactorsBlock(1).Var.DataType
+				If RemoveOneVarCount > 0 Then
+					_chartParams.RemoveRowsCalcOneVar = RemoveOneVarFactors(1).Var.VarNo
+					_chartParams.RemoveRowsCalcOneVarFormat = RemoveOneVarFactors(1).Var.Format
+					_chartParams.RemoveRowsCalcOneVarDataType = RemoveOneVarFactors(1).Var.DataType
 					RemoveOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, RepeatCount)
 				End If
 				_chartParams.RemoveRowsCalcOneVal = PanelObjects(224).V(0)
@@ -511,10 +511,10 @@ Partial Friend NotInheritable Class ChartParameters
 					Case 3 'last n, consec, do nothing
 					Case 4 'first n , notconsec
 						_chartParams.CalcRows.RowKeepMethod = 1
-						OutputPath = StringTable.ReadString(946769) + FactorsGroup(1).VarNameLabel + StringTable.ReadString(946784) + ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, FactorsGroup(1))
+						OutputPath = StringTable.ReadString(946769) + KeepOneVarFactors(1).VarNameLabel + StringTable.ReadString(946784) + ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, KeepOneVarFactors(1))
 					Case 5 'last n, not consec
 						_chartParams.CalcRows.RowKeepMethod = 1
-						OutputPath = StringTable.ReadString(946769) + FactorsBlock(1).VarNameLabel + StringTable.ReadString(946801) + ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, FactorsBlock(1))
+						OutputPath = StringTable.ReadString(946769) + RemoveOneVarFactors(1).VarNameLabel + StringTable.ReadString(946801) + ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, RemoveOneVarFactors(1))
 				End Select
 			Else
 				Select Case _chartParams.CalcRows.Method
@@ -527,22 +527,22 @@ Partial Friend NotInheritable Class ChartParameters
 					Case 3
 						OutputPath = StringTable.ReadString(1149846) & PanelObjects(164).V(0) & StringTable.ReadString(946911)
 					Case 4
-						OutputPath = StringTable.ReadString(946769) + FactorsGroup(1).VarNameLabel + StringTable.ReadString(946784) + ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, FactorsGroup(1))
+						OutputPath = StringTable.ReadString(946769) + KeepOneVarFactors(1).VarNameLabel + StringTable.ReadString(946784) + ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, KeepOneVarFactors(1))
 					Case 5
-						OutputPath = StringTable.ReadString(946769) + FactorsBlock(1).VarNameLabel + StringTable.ReadString(946801) + ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, FactorsBlock(1))
+						OutputPath = StringTable.ReadString(946769) + RemoveOneVarFactors(1).VarNameLabel + StringTable.ReadString(946801) + ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, RemoveOneVarFactors(1))
 				End Select
 			End If
 		Else
 			_chartParams.CalcRows.RowKeepMethod = PanelObjects(246).V(0)
 			If _chartParams.StagesSpecType = 0 Then
 				_chartParams.StageVar = SpecParser.ParseSingleIndex(0, PanelObjects(227).V(0))
-				ReDim FactorsColumn(1)
-				Call ProcDataHelpers.InitializeFactors(PanelObjects(227).V(0), 0, 0, ChildIndex, FactorsColumn)
+				ReDim StageVarFactors(1)
+				Call ProcDataHelpers.InitializeFactors(PanelObjects(227).V(0), 0, 0, StageVarCount, StageVarFactors)
 				StageLastRow = 0
-				If ChildIndex > 0 Then
-					_chartParams.StageVar = FactorsColumn(1).Var.VarNo
-					_chartParams.StageVarFormat = FactorsColumn(1).Var.Format
-					_chartParams.StageVarDataType = FactorsColumn(1).Var.DataType
+				If StageVarCount > 0 Then
+					_chartParams.StageVar = StageVarFactors(1).Var.VarNo
+					_chartParams.StageVarFormat = StageVarFactors(1).Var.Format
+					_chartParams.StageVarDataType = StageVarFactors(1).Var.DataType
 					StageLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, RepeatCount)
 				End If
 				_chartParams.CalcRows.Method = 7
@@ -553,32 +553,32 @@ Partial Friend NotInheritable Class ChartParameters
 
 			If _chartParams.CalcRows.RowKeepMethod = 1 Then
 				_chartParams.KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, PanelObjects(247).V(0))
-				ReDim FactorsLevel(1)
-				Call ProcDataHelpers.InitializeFactors(PanelObjects(247).V(0), 0, 0, StepCount, FactorsLevel)
+				ReDim KeepMultVarFactors(1)
+				Call ProcDataHelpers.InitializeFactors(PanelObjects(247).V(0), 0, 0, KeepMultVarCount, KeepMultVarFactors)
 				KeepMultLastRow = 0
-				If StepCount > 0 Then
-					_chartParams.KeepRowsCalcMultVar = FactorsLevel(1).Var.VarNo
-					_chartParams.KeepRowsCalcMultVarFormat = FactorsLevel(1).Var.Format
-					_chartParams.KeepRowsCalcMultVarDataType = FactorsLevel(1).Var.DataType
+				If KeepMultVarCount > 0 Then
+					_chartParams.KeepRowsCalcMultVar = KeepMultVarFactors(1).Var.VarNo
+					_chartParams.KeepRowsCalcMultVarFormat = KeepMultVarFactors(1).Var.Format
+					_chartParams.KeepRowsCalcMultVarDataType = KeepMultVarFactors(1).Var.DataType
 					KeepMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, RepeatCount)
 				End If
 				_chartParams.KeepRowsCalcMultVal = PanelObjects(248).V(0)
-				OutputPath = StringTable.ReadString(946769) + FactorsLevel(1).VarNameLabel + StringTable.ReadString(946784) + ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcMultVal, FactorsLevel(1))
+				OutputPath = StringTable.ReadString(946769) + KeepMultVarFactors(1).VarNameLabel + StringTable.ReadString(946784) + ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcMultVal, KeepMultVarFactors(1))
 			End If
 
 			If _chartParams.CalcRows.RowKeepMethod = 2 Then
 				_chartParams.RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, PanelObjects(249).V(0))
-				ReDim FactorsSet(1)
-				Call ProcDataHelpers.InitializeFactors(PanelObjects(249).V(0), 0, 0, PassCount, FactorsSet)
+				ReDim RemoveMultVarFactors(1)
+				Call ProcDataHelpers.InitializeFactors(PanelObjects(249).V(0), 0, 0, RemoveMultVarCount, RemoveMultVarFactors)
 				RemoveMultLastRow = 0
-				If PassCount > 0 Then
-					_chartParams.RemoveRowsCalcMultVar = FactorsSet(1).Var.VarNo
-					_chartParams.RemoveRowsCalcMultVarFormat = FactorsSet(1).Var.Format
-					_chartParams.RemoveRowsCalcMultVarDataType = FactorsSet(1).Var.DataType
+				If RemoveMultVarCount > 0 Then
+					_chartParams.RemoveRowsCalcMultVar = RemoveMultVarFactors(1).Var.VarNo
+					_chartParams.RemoveRowsCalcMultVarFormat = RemoveMultVarFactors(1).Var.Format
+					_chartParams.RemoveRowsCalcMultVarDataType = RemoveMultVarFactors(1).Var.DataType
 					RemoveMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, RepeatCount)
 				End If
 				_chartParams.RemoveRowsCalcMultVal = PanelObjects(250).V(0)
-				OutputPath = StringTable.ReadString(946769) + FactorsSet(1).VarNameLabel + StringTable.ReadString(946801) + ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcMultVal, FactorsSet(1))
+				OutputPath = StringTable.ReadString(946769) + RemoveMultVarFactors(1).VarNameLabel + StringTable.ReadString(946801) + ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcMultVal, RemoveMultVarFactors(1))
 			End If
 		End If
 L1:

@@ -108,18 +108,18 @@ Namespace Reporting
         Private StyleIndex As Integer
         Private BarWidth As Double
         Private BarSpacing As Double
-        Private FactorsPrimary() As Factors.FactorType
-        Private FactorsSecondary() As Factors.FactorType
-        Private FactorsTertiary() As Factors.FactorType
-        Private FactorsRow() As Factors.FactorType
-        Private FactorsColumn() As Factors.FactorType
+        Private LabelVarFactors() As Factors.FactorType
+        Private RespVarFactors() As Factors.FactorType
+        Private SubgroupVarFactors() As Factors.FactorType
+        Private PointLabelVarFactors() As Factors.FactorType
+        Private StageVarFactors() As Factors.FactorType
         Private FactorsLayer() As Factors.FactorType
-        Private FactorsGroup() As Factors.FactorType
-        Private FactorsBlock() As Factors.FactorType
+        Private KeepOneVarFactors() As Factors.FactorType
+        Private RemoveOneVarFactors() As Factors.FactorType
         Private FactorsPanel() As Factors.FactorType
         Private FactorsCell() As Factors.FactorType
-        Private FactorsLevel() As Factors.FactorType
-        Private FactorsSet() As Factors.FactorType
+        Private KeepMultVarFactors() As Factors.FactorType
+        Private RemoveMultVarFactors() As Factors.FactorType
         Private FactorsExtra() As Factors.FactorType
         Private FactorsAlt() As Factors.FactorType
         Private Alpha As Double
@@ -165,24 +165,24 @@ Namespace Reporting
         Private WeightValues() As Double
         Private SortOrder As Integer
         Private FilterMode As Integer
-        Private GroupMode As Integer
+        Private LabelVarCount As Integer
         Private SplitCount As Integer
         Private MergeCount As Integer
         Private JoinMode As Integer
         Private NestLevel As Integer
         Private DepthLevel As Integer
         Private TreeDepth As Integer
-        Private NodeCount As Integer
-        Private LeafCount As Integer
-        Private BranchCount As Integer
-        Private ChildIndex As Integer
+        Private RespVarCount As Integer
+        Private SubgroupVarCount As Integer
+        Private PointLabelVarCount As Integer
+        Private StageVarCount As Integer
         Private ParentIndex As Integer
-        Private SiblingIndex As Integer
-        Private RootIndex As Integer
+        Private KeepOneVarCount As Integer
+        Private RemoveOneVarCount As Integer
         Private ChainLength As Integer
         Private CycleCount As Integer
-        Private StepCount As Integer
-        Private PassCount As Integer
+        Private KeepMultVarCount As Integer
+        Private RemoveMultVarCount As Integer
         Private RetryCount As Integer
         Private TimeoutSeconds As Integer
         Private IsEnabled As Boolean

@@ -179,7 +179,7 @@ Namespace Reporting
                             ' the point label follows it.
                             _dispersionLabel = CStr(_cellGrid(row, _parameters.SubgroupSize + 1))
                             If _dispersionLabel > "" Then
-                                _lineNames(_parameters.obscount) = ProcDataHelpers.FormatValue(_dispersionLabel, _primaryFactors(1))
+                                _lineNames(_parameters.obscount) = ProcDataHelpers.FormatValue(_dispersionLabel, _labelVarFactors(1))
                             Else
                                 ' A blank or absent label falls back to the row number.
                                 _lineNames(_parameters.obscount) = Format(row, "")
@@ -190,7 +190,7 @@ Namespace Reporting
                         If _parameters.PointLabelVar > 0 Then
                             _dispersionLabel = CStr(_cellGrid(row, _parameters.SubgroupSize + 2))
                             If _dispersionLabel > "" Then
-                                _columnNames(_parameters.obscount) = ProcDataHelpers.FormatValue(_dispersionLabel, _loadFactors(1))
+                                _columnNames(_parameters.obscount) = ProcDataHelpers.FormatValue(_dispersionLabel, _pointLabelVarFactors(1))
                             Else
                                 _columnNames(_parameters.obscount) = ""
                             End If
@@ -382,7 +382,7 @@ Namespace Reporting
                                 If _parameters.LabelVar > 0 Then
                                     _dispersionLabel = CStr(_tagValues(_parameters.LabelVar))
                                     If _dispersionLabel > "" Then
-                                        _lineNames(_parameters.obscount) = ProcDataHelpers.FormatValue(_dispersionLabel, _primaryFactors(1))
+                                        _lineNames(_parameters.obscount) = ProcDataHelpers.FormatValue(_dispersionLabel, _labelVarFactors(1))
                                     Else
                                         _lineNames(_parameters.obscount) = Format(_iterationLimit, "")
                                     End If
@@ -392,7 +392,7 @@ Namespace Reporting
                                 If _parameters.PointLabelVar > 0 Then
                                     _dispersionLabel = CStr(_tagValues(_parameters.PointLabelVar))
                                     If _dispersionLabel > "" Then
-                                        _columnNames(_parameters.obscount) = ProcDataHelpers.FormatValue(_dispersionLabel, _loadFactors(1))
+                                        _columnNames(_parameters.obscount) = ProcDataHelpers.FormatValue(_dispersionLabel, _pointLabelVarFactors(1))
                                     Else
                                         _columnNames(_parameters.obscount) = ""
                                     End If

@@ -88,18 +88,18 @@ Partial Friend NotInheritable Class ControlChartBuilder2
             With _parameters
                 .RespVar = SpecParser.ParseSingleIndex(0, _panelObjects(208).V(0))  'variable values
             End With
-            ReDim _secondaryFactors(1)
-            Call ProcDataHelpers.InitializeFactors(_panelObjects(208).V(0), 0, 0, _bayCount, _secondaryFactors)
+            ReDim _respVarFactors(1)
+            Call ProcDataHelpers.InitializeFactors(_panelObjects(208).V(0), 0, 0, _respVarCount, _respVarFactors)
             _respLastRow = 0  'index for rows with data
             ' When the variable does not resolve, RespVar keeps the index parsed at 74 and
             ' _respLastRow stays 0.
-            If _bayCount > 0 Then  'var is ok
+            If _respVarCount > 0 Then  'var is ok
                 'update info for summay tabel and the spread (including analysis vars)
-                _parameters.RespVar = _secondaryFactors(1).Var.VarNo
-                _parameters.RespVarFormat = _secondaryFactors(1).Var.Format
-                _parameters.RespVarDataType = _secondaryFactors(1).Var.DataType
+                _parameters.RespVar = _respVarFactors(1).Var.VarNo
+                _parameters.RespVarFormat = _respVarFactors(1).Var.Format
+                _parameters.RespVarDataType = _respVarFactors(1).Var.DataType
                 _respLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RespVar, _slabCount)
-                _notesText = _secondaryFactors(1).VarNameLabel
+                _notesText = _respVarFactors(1).VarNameLabel
             End If
 
             ' SubgroupType 0 takes subgroups from a variable. Any other value uses the fixed size
@@ -110,14 +110,14 @@ Partial Friend NotInheritable Class ControlChartBuilder2
                 With _parameters
                     .SubgroupVar = SpecParser.ParseSingleIndex(0, _panelObjects(209).V(0))  'variable values
                 End With
-                ReDim _tertiaryFactors(1)
-                Call ProcDataHelpers.InitializeFactors(_panelObjects(209).V(0), 0, 0, _storyCount, _tertiaryFactors)
+                ReDim _subgroupVarFactors(1)
+                Call ProcDataHelpers.InitializeFactors(_panelObjects(209).V(0), 0, 0, _subgroupVarCount, _subgroupVarFactors)
                 _subgroupLastRow = 0  'index for rows with data
-                If (_storyCount > 0) Then  'var is ok
+                If (_subgroupVarCount > 0) Then  'var is ok
                     'update info for summay tabel and the spread (including analysis vars)
-                    _parameters.SubgroupVar = _tertiaryFactors(1).Var.VarNo
-                    _parameters.SubgroupVarFormat = _tertiaryFactors(1).Var.Format
-                    _parameters.SubgroupVarDataType = _tertiaryFactors(1).Var.DataType
+                    _parameters.SubgroupVar = _subgroupVarFactors(1).Var.VarNo
+                    _parameters.SubgroupVarFormat = _subgroupVarFactors(1).Var.Format
+                    _parameters.SubgroupVarDataType = _subgroupVarFactors(1).Var.DataType
                     _subgroupLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.SubgroupVar, _slabCount)
                 End If
             Else
@@ -136,34 +136,34 @@ Partial Friend NotInheritable Class ControlChartBuilder2
                 With _parameters
                     .KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(217).V(0))
                 End With
-                ReDim _materialFactors(1)
-                Call ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _gridLineCount, _materialFactors)
+                ReDim _keepOneVarFactors(1)
+                Call ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _keepOneVarCount, _keepOneVarFactors)
                 _keepOneLastRow = 0  'index for rows with data
-                If _gridLineCount > 0 Then  'var is ok
+                If _keepOneVarCount > 0 Then  'var is ok
                     'update info for summay tabel and the spread (including analysis vars)
-                    _parameters.KeepRowsCalcOneVar = _materialFactors(1).Var.VarNo
-                    _parameters.KeepRowsCalcOneVarFormat = _materialFactors(1).Var.Format
-                    _parameters.KeepRowsCalcOneVarDataType = _materialFactors(1).Var.DataType
+                    _parameters.KeepRowsCalcOneVar = _keepOneVarFactors(1).Var.VarNo
+                    _parameters.KeepRowsCalcOneVarFormat = _keepOneVarFactors(1).Var.Format
+                    _parameters.KeepRowsCalcOneVarDataType = _keepOneVarFactors(1).Var.DataType
                     _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcOneVar, _slabCount)
                 End If
                 _parameters.KeepRowsCalcOneVal = _panelObjects(218).V(0)  'check for only one val
             End If
 
-            ' Methods 4 and 5 exclude each other, so only one of _materialFactors and
-            ' _geometryFactors is filled in a pass.
+            ' Methods 4 and 5 exclude each other, so only one of _keepOneVarFactors and
+            ' _removeOneVarFactors is filled in a pass.
             If (_parameters.CalcRows.Method = 5) Then
                 'exclude row by 1 var=val
                 With _parameters
                     .RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(219).V(0))  'variable values
                 End With
-                ReDim _geometryFactors(1)
-                Call ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _zoneCount, _geometryFactors)
+                ReDim _removeOneVarFactors(1)
+                Call ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _removeOneVarCount, _removeOneVarFactors)
                 _removeOneLastRow = 0  'index for rows with data
-                If _zoneCount > 0 Then  'var is ok
+                If _removeOneVarCount > 0 Then  'var is ok
                     'update info for summay tabel and the spread (including analysis vars)
-                    _parameters.RemoveRowsCalcOneVar = _geometryFactors(1).Var.VarNo
-                    _parameters.RemoveRowsCalcOneVarFormat = _geometryFactors(1).Var.Format
-                    _parameters.RemoveRowsCalcOneVarDataType = _geometryFactors(1).Var.DataType
+                    _parameters.RemoveRowsCalcOneVar = _removeOneVarFactors(1).Var.VarNo
+                    _parameters.RemoveRowsCalcOneVarFormat = _removeOneVarFactors(1).Var.Format
+                    _parameters.RemoveRowsCalcOneVarDataType = _removeOneVarFactors(1).Var.DataType
                     _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcOneVar, _slabCount)
                 End If
                 _parameters.RemoveRowsCalcOneVal = _panelObjects(220).V(0)  'check for only one val
@@ -179,13 +179,13 @@ Partial Friend NotInheritable Class ControlChartBuilder2
                     Case 3
                     Case 4
                         _parameters.CalcRows.RowKeepMethod = 1
-                        ' _materialFactors(1) is read under the same Method = 4 test that filled
+                        ' _keepOneVarFactors(1) is read under the same Method = 4 test that filled
                         ' it at 119.
-                        _designCode = StringTable.ReadString(946769) & _materialFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcOneVal, _materialFactors(1))
+                        _designCode = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcOneVal, _keepOneVarFactors(1))
 
                     Case 5
                         _parameters.CalcRows.RowKeepMethod = 1
-                        _designCode = StringTable.ReadString(946769) & _geometryFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcOneVal, _geometryFactors(1))
+                        _designCode = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
 
                 End Select
             Else
@@ -199,10 +199,10 @@ Partial Friend NotInheritable Class ControlChartBuilder2
                     Case 3
                         _designCode = StringTable.ReadString(1018302) & _panelObjects(163).V(0) & StringTable.ReadString(946911)
                     Case 4
-                        _designCode = StringTable.ReadString(946769) & _materialFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcOneVal, _materialFactors(1))
+                        _designCode = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcOneVal, _keepOneVarFactors(1))
 
                     Case 5
-                        _designCode = StringTable.ReadString(946769) & _geometryFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcOneVal, _geometryFactors(1))
+                        _designCode = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
                 End Select
             End If
 
@@ -217,14 +217,14 @@ Partial Friend NotInheritable Class ControlChartBuilder2
                 With _parameters
                     .StageVar = SpecParser.ParseSingleIndex(0, _panelObjects(227).V(0))  'variable values
                 End With
-                ReDim _resistanceFactors(1)
-                Call ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _spanCount, _resistanceFactors)
+                ReDim _stageVarFactors(1)
+                Call ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _stageVarCount, _stageVarFactors)
                 _stageLastRow = 0  'index for rows with data
-                If (_spanCount > 0) Then  'var is ok
+                If (_stageVarCount > 0) Then  'var is ok
                     'update info for summay tabel and the spread (including analysis vars)
-                    _parameters.StageVar = _resistanceFactors(1).Var.VarNo
-                    _parameters.StageVarFormat = _resistanceFactors(1).Var.Format
-                    _parameters.StageVarDataType = _resistanceFactors(1).Var.DataType
+                    _parameters.StageVar = _stageVarFactors(1).Var.VarNo
+                    _parameters.StageVarFormat = _stageVarFactors(1).Var.Format
+                    _parameters.StageVarDataType = _stageVarFactors(1).Var.DataType
                     _stageLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.StageVar, _slabCount)
                 End If
                 _parameters.CalcRows.Method = 7
@@ -239,20 +239,20 @@ Partial Friend NotInheritable Class ControlChartBuilder2
                 With _parameters
                     .KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(242).V(0))
                 End With
-                ReDim _strainFactors(1)
-                Call ProcDataHelpers.InitializeFactors(_panelObjects(242).V(0), 0, 0, _phaseCount, _strainFactors)
+                ReDim _keepMultVarFactors(1)
+                Call ProcDataHelpers.InitializeFactors(_panelObjects(242).V(0), 0, 0, _keepMultVarCount, _keepMultVarFactors)
                 _keepMultLastRow = 0  'index for rows with data
-                If _phaseCount > 0 Then  'var is ok
+                If _keepMultVarCount > 0 Then  'var is ok
                     'update info for summay tabel and the spread (including analysis vars)
-                    _parameters.KeepRowsCalcMultVar = _strainFactors(1).Var.VarNo
-                    _parameters.KeepRowsCalcMultVarFormat = _strainFactors(1).Var.Format
-                    _parameters.KeepRowsCalcMultVarDataType = _strainFactors(1).Var.DataType
+                    _parameters.KeepRowsCalcMultVar = _keepMultVarFactors(1).Var.VarNo
+                    _parameters.KeepRowsCalcMultVarFormat = _keepMultVarFactors(1).Var.Format
+                    _parameters.KeepRowsCalcMultVarDataType = _keepMultVarFactors(1).Var.DataType
                     _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcMultVar, _slabCount)
                 End If
 
                 _parameters.KeepRowsCalcMultVal = _panelObjects(243).V(0)  'check for only range val
 
-                _designCode = StringTable.ReadString(946769) & _strainFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcMultVal, _strainFactors(1))
+                _designCode = StringTable.ReadString(946769) & _keepMultVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcMultVal, _keepMultVarFactors(1))
 
             End If
 
@@ -260,20 +260,20 @@ Partial Friend NotInheritable Class ControlChartBuilder2
                 With _parameters
                     .RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(244).V(0))
                 End With
-                ReDim _codeFactors(1)
-                Call ProcDataHelpers.InitializeFactors(_panelObjects(244).V(0), 0, 0, _cycleCount, _codeFactors)
+                ReDim _removeMultVarFactors(1)
+                Call ProcDataHelpers.InitializeFactors(_panelObjects(244).V(0), 0, 0, _removeMultVarCount, _removeMultVarFactors)
                 _removeMultLastRow = 0  'index for rows with data
-                If (_cycleCount > 0) Then  'var is ok
+                If (_removeMultVarCount > 0) Then  'var is ok
                     'update info for summay tabel and the spread (including analysis vars)
-                    _parameters.RemoveRowsCalcMultVar = _codeFactors(1).Var.VarNo
-                    _parameters.RemoveRowsCalcMultVarFormat = _codeFactors(1).Var.Format
-                    _parameters.RemoveRowsCalcMultVarDataType = _codeFactors(1).Var.DataType
+                    _parameters.RemoveRowsCalcMultVar = _removeMultVarFactors(1).Var.VarNo
+                    _parameters.RemoveRowsCalcMultVarFormat = _removeMultVarFactors(1).Var.Format
+                    _parameters.RemoveRowsCalcMultVarDataType = _removeMultVarFactors(1).Var.DataType
                     _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcMultVar, _slabCount)
                 End If
 
                 _parameters.RemoveRowsCalcMultVal = _panelObjects(245).V(0)  'check for only range val
 
-                _designCode = StringTable.ReadString(946769) & _codeFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcMultVal, _codeFactors(1))
+                _designCode = StringTable.ReadString(946769) & _removeMultVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcMultVal, _removeMultVarFactors(1))
 
             End If
         End If
@@ -402,14 +402,14 @@ Partial Friend NotInheritable Class ControlChartBuilder2
         With _parameters
             .LabelVar = SpecParser.ParseSingleIndex(0, _panelObjects(2).V(0))
         End With
-        ReDim _primaryFactors(1)
-        Call ProcDataHelpers.InitializeFactors(_panelObjects(2).V(0), 0, 0, _iterationCount, _primaryFactors)
+        ReDim _labelVarFactors(1)
+        Call ProcDataHelpers.InitializeFactors(_panelObjects(2).V(0), 0, 0, _labelVarCount, _labelVarFactors)
         _printWidth = 0
         ' _printWidth starts at the label variable's last filled row. The loop at 418 raises it to
         ' the longest column.
-        If (_iterationCount > 0) Then
-            _parameters.LabelVar = _primaryFactors(1).Var.VarNo
-            _parameters.LabelVarFormat = _primaryFactors(1).Var.Format
+        If (_labelVarCount > 0) Then
+            _parameters.LabelVar = _labelVarFactors(1).Var.VarNo
+            _parameters.LabelVarFormat = _labelVarFactors(1).Var.Format
             _printWidth = ProcDataHelpers.FindLastFilledRow(_parameters.LabelVar, _slabCount)
         End If
 
@@ -417,13 +417,13 @@ Partial Friend NotInheritable Class ControlChartBuilder2
         With _parameters
             .PointLabelVar = SpecParser.ParseSingleIndex(0, _panelObjects(228).V(0))
         End With
-        ReDim _loadFactors(1)
-        Call ProcDataHelpers.InitializeFactors(_panelObjects(228).V(0), 0, 0, _floorCount, _loadFactors)
+        ReDim _pointLabelVarFactors(1)
+        Call ProcDataHelpers.InitializeFactors(_panelObjects(228).V(0), 0, 0, _pointLabelVarCount, _pointLabelVarFactors)
         _pointLabelLastRow = 0
-        If (_floorCount > 0) Then
-            _parameters.PointLabelVar = _loadFactors(1).Var.VarNo
-            _parameters.PointLabelVarFormat = _loadFactors(1).Var.Format
-            _parameters.PointLabelVarDataType = _loadFactors(1).Var.DataType
+        If (_pointLabelVarCount > 0) Then
+            _parameters.PointLabelVar = _pointLabelVarFactors(1).Var.VarNo
+            _parameters.PointLabelVarFormat = _pointLabelVarFactors(1).Var.Format
+            _parameters.PointLabelVarDataType = _pointLabelVarFactors(1).Var.DataType
             _pointLabelLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.PointLabelVar, _slabCount)
         End If
 
@@ -453,7 +453,7 @@ Partial Friend NotInheritable Class ControlChartBuilder2
             _orderLimit = _labelIndex
 
             ReDim Preserve _secondaryLoadFactors(_labelIndex)
-            _secondaryLoadFactors(_labelIndex) = _primaryFactors(1)
+            _secondaryLoadFactors(_labelIndex) = _labelVarFactors(1)
         Else
             _labelIndex = _parameters.NumVars
         End If
@@ -463,7 +463,7 @@ Partial Friend NotInheritable Class ControlChartBuilder2
             _labelIndex = _parameters.NumVars + 2
             _lastIndex = _labelIndex
             ReDim Preserve _secondaryLoadFactors(_labelIndex)
-            _secondaryLoadFactors(_labelIndex) = _loadFactors(1)
+            _secondaryLoadFactors(_labelIndex) = _pointLabelVarFactors(1)
         End If
 
         ReDim _labelTexts(_labelIndex)
@@ -586,14 +586,14 @@ Partial Friend NotInheritable Class ControlChartBuilder2
                 With _parameters
                     .KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(221).V(0))
                 End With
-                ReDim _materialFactors(1)
-                Call ProcDataHelpers.InitializeFactors(_panelObjects(221).V(0), 0, 0, _gridLineCount, _materialFactors)
+                ReDim _keepOneVarFactors(1)
+                Call ProcDataHelpers.InitializeFactors(_panelObjects(221).V(0), 0, 0, _keepOneVarCount, _keepOneVarFactors)
                 _keepOneLastRow = 0  'index for rows with data
-                If _gridLineCount > 0 Then  'var is ok
+                If _keepOneVarCount > 0 Then  'var is ok
                     'update info for summay tabel and the spread (including analysis vars)
-                    _parameters.KeepRowsCalcOneVar = _materialFactors(1).Var.VarNo
-                    _parameters.KeepRowsCalcOneVarFormat = _materialFactors(1).Var.Format
-                    _parameters.KeepRowsCalcOneVarDataType = _materialFactors(1).Var.DataType
+                    _parameters.KeepRowsCalcOneVar = _keepOneVarFactors(1).Var.VarNo
+                    _parameters.KeepRowsCalcOneVarFormat = _keepOneVarFactors(1).Var.Format
+                    _parameters.KeepRowsCalcOneVarDataType = _keepOneVarFactors(1).Var.DataType
                     _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcOneVar, _slabCount)
                 End If
                 _parameters.KeepRowsCalcOneVal = _panelObjects(222).V(0)  'check for only one val
@@ -603,14 +603,14 @@ Partial Friend NotInheritable Class ControlChartBuilder2
                 With _parameters
                     .RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(223).V(0))
                 End With
-                ReDim _geometryFactors(1)
-                Call ProcDataHelpers.InitializeFactors(_panelObjects(223).V(0), 0, 0, _zoneCount, _geometryFactors)
+                ReDim _removeOneVarFactors(1)
+                Call ProcDataHelpers.InitializeFactors(_panelObjects(223).V(0), 0, 0, _removeOneVarCount, _removeOneVarFactors)
                 _removeOneLastRow = 0  'index for rows with data
-                If (_zoneCount > 0) Then  'var is ok
+                If (_removeOneVarCount > 0) Then  'var is ok
                     'update info for summay tabel and the spread (including analysis vars)
-                    _parameters.RemoveRowsCalcOneVar = _geometryFactors(1).Var.VarNo
-                    _parameters.RemoveRowsCalcOneVarFormat = _geometryFactors(1).Var.Format
-                    _parameters.RemoveRowsCalcOneVarDataType = _geometryFactors(1).Var.DataType
+                    _parameters.RemoveRowsCalcOneVar = _removeOneVarFactors(1).Var.VarNo
+                    _parameters.RemoveRowsCalcOneVarFormat = _removeOneVarFactors(1).Var.Format
+                    _parameters.RemoveRowsCalcOneVarDataType = _removeOneVarFactors(1).Var.DataType
                     _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcOneVar, _slabCount)
                 End If
                 _parameters.RemoveRowsCalcOneVal = _panelObjects(224).V(0)  'check for only one val
@@ -624,11 +624,11 @@ Partial Friend NotInheritable Class ControlChartBuilder2
                     Case 3
                     Case 4
                         _parameters.CalcRows.RowKeepMethod = 1
-                        _designCode = StringTable.ReadString(946769) & _materialFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcOneVal, _materialFactors(1))
+                        _designCode = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcOneVal, _keepOneVarFactors(1))
 
                     Case 5
                         _parameters.CalcRows.RowKeepMethod = 1
-                        _designCode = StringTable.ReadString(946769) & _geometryFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcOneVal, _geometryFactors(1))
+                        _designCode = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
 
                 End Select
             Else
@@ -642,10 +642,10 @@ Partial Friend NotInheritable Class ControlChartBuilder2
                     Case 3
                         _designCode = StringTable.ReadString(1018302) & _panelObjects(164).V(0) & StringTable.ReadString(946911)
                     Case 4
-                        _designCode = StringTable.ReadString(946769) & _materialFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcOneVal, _materialFactors(1))
+                        _designCode = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcOneVal, _keepOneVarFactors(1))
 
                     Case 5
-                        _designCode = StringTable.ReadString(946769) & _geometryFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcOneVal, _geometryFactors(1))
+                        _designCode = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
                 End Select
             End If
         Else
@@ -656,14 +656,14 @@ Partial Friend NotInheritable Class ControlChartBuilder2
                 With _parameters
                     .StageVar = SpecParser.ParseSingleIndex(0, _panelObjects(227).V(0))  'variable values
                 End With
-                ReDim _resistanceFactors(1)
-                Call ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _spanCount, _resistanceFactors)
+                ReDim _stageVarFactors(1)
+                Call ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _stageVarCount, _stageVarFactors)
                 _stageLastRow = 0  'index for rows with data
-                If (_spanCount > 0) Then  'var is ok
+                If (_stageVarCount > 0) Then  'var is ok
                     'update info for summay tabel and the spread (including analysis vars)
-                    _parameters.StageVar = _resistanceFactors(1).Var.VarNo
-                    _parameters.StageVarFormat = _resistanceFactors(1).Var.Format
-                    _parameters.StageVarDataType = _resistanceFactors(1).Var.DataType
+                    _parameters.StageVar = _stageVarFactors(1).Var.VarNo
+                    _parameters.StageVarFormat = _stageVarFactors(1).Var.Format
+                    _parameters.StageVarDataType = _stageVarFactors(1).Var.DataType
                     _stageLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.StageVar, _slabCount)
                 End If
                 _parameters.CalcRows.Method = 7
@@ -677,19 +677,19 @@ Partial Friend NotInheritable Class ControlChartBuilder2
                 With _parameters
                     .KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(247).V(0))  'variable values
                 End With
-                ReDim _strainFactors(1)
-                Call ProcDataHelpers.InitializeFactors(_panelObjects(247).V(0), 0, 0, _phaseCount, _strainFactors)
+                ReDim _keepMultVarFactors(1)
+                Call ProcDataHelpers.InitializeFactors(_panelObjects(247).V(0), 0, 0, _keepMultVarCount, _keepMultVarFactors)
                 _keepMultLastRow = 0  'index for rows with data
-                If (_phaseCount > 0) Then  'var is ok
+                If (_keepMultVarCount > 0) Then  'var is ok
                     'update info for summay tabel and the spread (including analysis vars)
-                    _parameters.KeepRowsCalcMultVar = _strainFactors(1).Var.VarNo
-                    _parameters.KeepRowsCalcMultVarFormat = _strainFactors(1).Var.Format
-                    _parameters.KeepRowsCalcMultVarDataType = _strainFactors(1).Var.DataType
+                    _parameters.KeepRowsCalcMultVar = _keepMultVarFactors(1).Var.VarNo
+                    _parameters.KeepRowsCalcMultVarFormat = _keepMultVarFactors(1).Var.Format
+                    _parameters.KeepRowsCalcMultVarDataType = _keepMultVarFactors(1).Var.DataType
                     _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.KeepRowsCalcMultVar, _slabCount)
                 End If
                 _parameters.KeepRowsCalcMultVal = _panelObjects(248).V(0)  'check for only range val
 
-                _designCode = StringTable.ReadString(946769) & _strainFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcMultVal, _strainFactors(1))
+                _designCode = StringTable.ReadString(946769) & _keepMultVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parameters.KeepRowsCalcMultVal, _keepMultVarFactors(1))
 
             End If
 
@@ -697,19 +697,19 @@ Partial Friend NotInheritable Class ControlChartBuilder2
                 With _parameters
                     .RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(249).V(0))  'variable values
                 End With
-                ReDim _codeFactors(1)
-                Call ProcDataHelpers.InitializeFactors(_panelObjects(249).V(0), 0, 0, _cycleCount, _codeFactors)
+                ReDim _removeMultVarFactors(1)
+                Call ProcDataHelpers.InitializeFactors(_panelObjects(249).V(0), 0, 0, _removeMultVarCount, _removeMultVarFactors)
                 _removeMultLastRow = 0  'index for rows with data
-                If (_cycleCount > 0) Then  'var is ok
+                If (_removeMultVarCount > 0) Then  'var is ok
                     'update info for summay tabel and the spread (including analysis vars)
-                    _parameters.RemoveRowsCalcMultVar = _codeFactors(1).Var.VarNo
-                    _parameters.RemoveRowsCalcMultVarFormat = _codeFactors(1).Var.Format
-                    _parameters.RemoveRowsCalcMultVarDataType = _codeFactors(1).Var.DataType
+                    _parameters.RemoveRowsCalcMultVar = _removeMultVarFactors(1).Var.VarNo
+                    _parameters.RemoveRowsCalcMultVarFormat = _removeMultVarFactors(1).Var.Format
+                    _parameters.RemoveRowsCalcMultVarDataType = _removeMultVarFactors(1).Var.DataType
                     _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_parameters.RemoveRowsCalcMultVar, _slabCount)
                 End If
 
                 _parameters.RemoveRowsCalcMultVal = _panelObjects(250).V(0)  'check for only range val
-                _designCode = StringTable.ReadString(946769) & _codeFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcMultVal, _codeFactors(1))
+                _designCode = StringTable.ReadString(946769) & _removeMultVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parameters.RemoveRowsCalcMultVal, _removeMultVarFactors(1))
 
             End If
         End If

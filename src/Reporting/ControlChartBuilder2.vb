@@ -95,18 +95,18 @@ Namespace Reporting
 		Dim _printedCount As Integer
 		Dim _sumValue As Double
 		Dim _averageValue As Double
-		Dim _primaryFactors() As Factors.FactorType
-		Dim _secondaryFactors() As Factors.FactorType
-		Dim _tertiaryFactors() As Factors.FactorType
-		Dim _loadFactors() As Factors.FactorType
-		Dim _resistanceFactors() As Factors.FactorType
+		Dim _labelVarFactors() As Factors.FactorType
+		Dim _respVarFactors() As Factors.FactorType
+		Dim _subgroupVarFactors() As Factors.FactorType
+		Dim _pointLabelVarFactors() As Factors.FactorType
+		Dim _stageVarFactors() As Factors.FactorType
 		Dim _safetyFactors() As Factors.FactorType
-		Dim _materialFactors() As Factors.FactorType
-		Dim _geometryFactors() As Factors.FactorType
+		Dim _keepOneVarFactors() As Factors.FactorType
+		Dim _removeOneVarFactors() As Factors.FactorType
 		Dim _environmentFactors() As Factors.FactorType
 		Dim _stressFactors() As Factors.FactorType
-		Dim _strainFactors() As Factors.FactorType
-		Dim _codeFactors() As Factors.FactorType
+		Dim _keepMultVarFactors() As Factors.FactorType
+		Dim _removeMultVarFactors() As Factors.FactorType
 		Dim _reductionFactors() As Factors.FactorType
 		Dim _combinationFactors() As Factors.FactorType
 		Dim _baseDistance As Double
@@ -152,24 +152,24 @@ Namespace Reporting
 		Dim _coefficients() As Double
 		Dim _errorCode As Integer
 		Dim _obsCount As Integer
-		Dim _iterationCount As Integer
+		Dim _labelVarCount As Integer
 		Dim _convergenceCount As Integer
 		Dim _restartCount As Integer
 		Dim _checkpointCount As Integer
 		Dim _pointsPerSide As Integer
 		Dim _dimensionCount As Integer
 		Dim _rebarCount As Integer
-		Dim _bayCount As Integer
-		Dim _storyCount As Integer
-		Dim _floorCount As Integer
-		Dim _spanCount As Integer
+		Dim _respVarCount As Integer
+		Dim _subgroupVarCount As Integer
+		Dim _pointLabelVarCount As Integer
+		Dim _stageVarCount As Integer
 		Dim _panelCount As Integer
-		Dim _gridLineCount As Integer
-		Dim _zoneCount As Integer
+		Dim _keepOneVarCount As Integer
+		Dim _removeOneVarCount As Integer
 		Dim _regionCount As Integer
 		Dim _stageCount As Integer
-		Dim _phaseCount As Integer
-		Dim _cycleCount As Integer
+		Dim _keepMultVarCount As Integer
+		Dim _removeMultVarCount As Integer
 		Dim _layerCount As Integer
 		Dim _sheetCount As Integer
 		Dim _isRowIncluded As Boolean

@@ -220,7 +220,7 @@ Partial Friend NotInheritable Class ControlChartBuilder3
                If ((_chartParams.LabelVar > 0)) Then
                   _titleText = CStr(_cellValues(index, _chartParams.SubgroupSize + 1))
                   If ((_titleText) > "") Then
-                     _categoryLabels(_chartParams.obscount) = ProcDataHelpers.FormatValue(_titleText, _primaryFactors(1))
+                     _categoryLabels(_chartParams.obscount) = ProcDataHelpers.FormatValue(_titleText, _labelVarFactors(1))
                   Else
                      _categoryLabels(_chartParams.obscount) = Format(index)
                   End If
@@ -231,7 +231,7 @@ Partial Friend NotInheritable Class ControlChartBuilder3
                If ((_chartParams.PointLabelVar > 0)) Then
                   _titleText = CStr(_cellValues(index, _chartParams.SubgroupSize + 2))
                   If ((_titleText) > "") Then
-                     _rowLabels(_chartParams.obscount) = ProcDataHelpers.FormatValue(_titleText, _columnFactors(1))
+                     _rowLabels(_chartParams.obscount) = ProcDataHelpers.FormatValue(_titleText, _pointLabelVarFactors(1))
                   Else
                      _rowLabels(_chartParams.obscount) = StringTable.ReadString(570647)
                   End If
@@ -242,7 +242,7 @@ Partial Friend NotInheritable Class ControlChartBuilder3
                If ((_chartParams.PointLabelUpperVar > 0)) Then
                   _titleText = CStr(_cellValues(index, _chartParams.SubgroupSize + 3))
                   If ((_titleText) > "") Then
-                     _rowLabels(_chartParams.obscount) = _rowLabels(_chartParams.obscount) & StringTable.ReadString(570636) & ProcDataHelpers.FormatValue(_titleText, _nestedFactors(1))
+                     _rowLabels(_chartParams.obscount) = _rowLabels(_chartParams.obscount) & StringTable.ReadString(570636) & ProcDataHelpers.FormatValue(_titleText, _pointLabelUpperVarFactors(1))
                   Else
                      _rowLabels(_chartParams.obscount) = _rowLabels(_chartParams.obscount) & StringTable.ReadString(1018450)
                   End If
@@ -468,7 +468,7 @@ Partial Friend NotInheritable Class ControlChartBuilder3
                      If ((_chartParams.LabelVar > 0)) Then
                         _titleText = CStr(_metadataValues(_chartParams.LabelVar))
                         If ((_titleText) > "") Then
-                           _categoryLabels(_chartParams.obscount) = ProcDataHelpers.FormatValue(_titleText, _primaryFactors(1))
+                           _categoryLabels(_chartParams.obscount) = ProcDataHelpers.FormatValue(_titleText, _labelVarFactors(1))
                         Else
                            _categoryLabels(_chartParams.obscount) = Format(_matrixRows)
                         End If
@@ -479,7 +479,7 @@ Partial Friend NotInheritable Class ControlChartBuilder3
                      If ((_chartParams.PointLabelVar > 0)) Then
                         _titleText = CStr(_metadataValues(_chartParams.PointLabelVar))
                         If ((_titleText) > "") Then
-                           _rowLabels(_chartParams.obscount) = ProcDataHelpers.FormatValue(_titleText, _columnFactors(1))
+                           _rowLabels(_chartParams.obscount) = ProcDataHelpers.FormatValue(_titleText, _pointLabelVarFactors(1))
                         Else
                            _rowLabels(_chartParams.obscount) = StringTable.ReadString(570647)
                         End If
@@ -490,7 +490,7 @@ Partial Friend NotInheritable Class ControlChartBuilder3
                      If ((_chartParams.PointLabelUpperVar > 0)) Then
                         _titleText = CStr(_metadataValues(_chartParams.PointLabelUpperVar))
                         If ((_titleText) > "") Then
-                           _rowLabels(_chartParams.obscount) = _rowLabels(_chartParams.obscount) & StringTable.ReadString(570636) & ProcDataHelpers.FormatValue(_titleText, _nestedFactors(1))
+                           _rowLabels(_chartParams.obscount) = _rowLabels(_chartParams.obscount) & StringTable.ReadString(570636) & ProcDataHelpers.FormatValue(_titleText, _pointLabelUpperVarFactors(1))
                         Else
                            _rowLabels(_chartParams.obscount) = _rowLabels(_chartParams.obscount) & StringTable.ReadString(1018450)
                         End If

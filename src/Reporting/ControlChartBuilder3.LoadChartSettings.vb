@@ -110,18 +110,18 @@ Namespace Reporting
                 End With
                 ' Only slot 1 of each factor array is read afterwards, so a size of 1 is enough
                 ' here.
-                ReDim _secondaryFactors(1)
-                Call ProcDataHelpers.InitializeFactors(_panelObjects(208).V(0), 0, 0, _upperIndex, _secondaryFactors)
+                ReDim _respVarFactors(1)
+                Call ProcDataHelpers.InitializeFactors(_panelObjects(208).V(0), 0, 0, _respVarCount, _respVarFactors)
 
                 ' Each counter is reset to 0 first, so a variable that is not found leaves it at
                 ' 0.
                 _respLastRow = 0
-                If _upperIndex > 0 Then
-                    _chartParams.RespVar = _secondaryFactors(1).Var.VarNo
-                    _chartParams.RespVarFormat = _secondaryFactors(1).Var.Format
-                    _chartParams.RespVarDataType = _secondaryFactors(1).Var.DataType
+                If _respVarCount > 0 Then
+                    _chartParams.RespVar = _respVarFactors(1).Var.VarNo
+                    _chartParams.RespVarFormat = _respVarFactors(1).Var.Format
+                    _chartParams.RespVarDataType = _respVarFactors(1).Var.DataType
                     _respLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RespVar, _lastColumn)
-                    _formulaText = _secondaryFactors(1).VarNameLabel
+                    _formulaText = _respVarFactors(1).VarNameLabel
                 End If
 
                 _chartParams.SubgroupType = _panelObjects(225).V(0)
@@ -130,13 +130,13 @@ Namespace Reporting
                     With _chartParams
                         .SubgroupVar = SpecParser.ParseSingleIndex(0, _panelObjects(209).V(0))
                     End With
-                    ReDim _rowFactors(1)
-                    Call ProcDataHelpers.InitializeFactors(_panelObjects(209).V(0), 0, 0, _trendIndex, _rowFactors)
+                    ReDim _subgroupVarFactors(1)
+                    Call ProcDataHelpers.InitializeFactors(_panelObjects(209).V(0), 0, 0, _subgroupVarCount, _subgroupVarFactors)
                     _subgroupLastRow = 0
-                    If _trendIndex > 0 Then
-                        _chartParams.SubgroupVar = _rowFactors(1).Var.VarNo
-                        _chartParams.SubgroupVarFormat = _rowFactors(1).Var.Format
-                        _chartParams.SubgroupVarDataType = _rowFactors(1).Var.DataType
+                    If _subgroupVarCount > 0 Then
+                        _chartParams.SubgroupVar = _subgroupVarFactors(1).Var.VarNo
+                        _chartParams.SubgroupVarFormat = _subgroupVarFactors(1).Var.Format
+                        _chartParams.SubgroupVarDataType = _subgroupVarFactors(1).Var.DataType
                         _subgroupLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.SubgroupVar, _lastColumn)
                     End If
                 Else
@@ -155,13 +155,13 @@ Namespace Reporting
                     With _chartParams
                         .KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(217).V(0))
                     End With
-                    ReDim _randomFactors(1)
-                    Call ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _autocorrelationLag, _randomFactors)
+                    ReDim _keepOneVarFactors(1)
+                    Call ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _keepOneVarCount, _keepOneVarFactors)
                     _keepOneLastRow = 0
-                    If _autocorrelationLag > 0 Then
-                        _chartParams.KeepRowsCalcOneVar = _randomFactors(1).Var.VarNo
-                        _chartParams.KeepRowsCalcOneVarFormat = _randomFactors(1).Var.Format
-                        _chartParams.KeepRowsCalcOneVarDataType = _randomFactors(1).Var.DataType
+                    If _keepOneVarCount > 0 Then
+                        _chartParams.KeepRowsCalcOneVar = _keepOneVarFactors(1).Var.VarNo
+                        _chartParams.KeepRowsCalcOneVarFormat = _keepOneVarFactors(1).Var.Format
+                        _chartParams.KeepRowsCalcOneVarDataType = _keepOneVarFactors(1).Var.DataType
                         _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, _lastColumn)
                     End If
 
@@ -172,13 +172,13 @@ Namespace Reporting
                     With _chartParams
                         .RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(219).V(0))
                     End With
-                    ReDim _blockFactors(1)
-                    Call ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _partitionCount, _blockFactors)
+                    ReDim _removeOneVarFactors(1)
+                    Call ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _removeOneVarCount, _removeOneVarFactors)
                     _removeOneLastRow = 0
-                    If _partitionCount > 0 Then
-                        _chartParams.RemoveRowsCalcOneVar = _blockFactors(1).Var.VarNo
-                        _chartParams.RemoveRowsCalcOneVarFormat = _blockFactors(1).Var.Format
-                        _chartParams.RemoveRowsCalcOneVarDataType = _blockFactors(1).Var.DataType
+                    If _removeOneVarCount > 0 Then
+                        _chartParams.RemoveRowsCalcOneVar = _removeOneVarFactors(1).Var.VarNo
+                        _chartParams.RemoveRowsCalcOneVarFormat = _removeOneVarFactors(1).Var.Format
+                        _chartParams.RemoveRowsCalcOneVarDataType = _removeOneVarFactors(1).Var.DataType
                         _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, _lastColumn)
                     End If
 
@@ -192,13 +192,13 @@ Namespace Reporting
                         Case 0, 1, 2, 3
                         Case 4
                             _chartParams.CalcRows.RowKeepMethod = 1
-                            ' _randomFactors(1) exists here because Method 4 already
+                            ' _keepOneVarFactors(1) exists here because Method 4 already
                             ' re-dimensioned it above. Likewise, Method 5 re-dimensioned
-                            ' _blockFactors.
-                            _baseLabel = StringTable.ReadString(946769) & _randomFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, _randomFactors(1))
+                            ' _removeOneVarFactors.
+                            _baseLabel = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, _keepOneVarFactors(1))
                         Case 5
                             _chartParams.CalcRows.RowKeepMethod = 1
-                            _baseLabel = StringTable.ReadString(946769) & _blockFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, _blockFactors(1))
+                            _baseLabel = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
                     End Select
 
                 Else
@@ -213,9 +213,9 @@ Namespace Reporting
                         Case 3
                             _baseLabel = StringTable.ReadString(1018302) & _panelObjects(163).V(0) & StringTable.ReadString(946911)
                         Case 4
-                            _baseLabel = StringTable.ReadString(946769) & _randomFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, _randomFactors(1))
+                            _baseLabel = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, _keepOneVarFactors(1))
                         Case 5
-                            _baseLabel = StringTable.ReadString(946769) & _blockFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, _blockFactors(1))
+                            _baseLabel = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
                     End Select
 
                 End If
@@ -230,13 +230,13 @@ Namespace Reporting
                     With _chartParams
                         .StageVar = SpecParser.ParseSingleIndex(0, _panelObjects(227).V(0))
                     End With
-                    ReDim _crossedFactors(1)
-                    Call ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _periodLength, _crossedFactors)
+                    ReDim _stageVarFactors(1)
+                    Call ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _stageVarCount, _stageVarFactors)
                     _stageLastRow = 0
-                    If _periodLength > 0 Then
-                        _chartParams.StageVar = _crossedFactors(1).Var.VarNo
-                        _chartParams.StageVarFormat = _crossedFactors(1).Var.Format
-                        _chartParams.StageVarDataType = _crossedFactors(1).Var.DataType
+                    If _stageVarCount > 0 Then
+                        _chartParams.StageVar = _stageVarFactors(1).Var.VarNo
+                        _chartParams.StageVarFormat = _stageVarFactors(1).Var.Format
+                        _chartParams.StageVarDataType = _stageVarFactors(1).Var.DataType
                         _stageLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, _lastColumn)
                     End If
                     _chartParams.CalcRows.Method = 7
@@ -254,36 +254,36 @@ Namespace Reporting
                     With _chartParams
                         .KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(242).V(0))
                     End With
-                    ReDim _interactionFactors(1)
-                    Call ProcDataHelpers.InitializeFactors(_panelObjects(242).V(0), 0, 0, _blockCount, _interactionFactors)
+                    ReDim _keepMultVarFactors(1)
+                    Call ProcDataHelpers.InitializeFactors(_panelObjects(242).V(0), 0, 0, _keepMultVarCount, _keepMultVarFactors)
                     _keepMultLastRow = 0
-                    If _blockCount > 0 Then
-                        _chartParams.KeepRowsCalcMultVar = _interactionFactors(1).Var.VarNo
-                        _chartParams.KeepRowsCalcMultVarFormat = _interactionFactors(1).Var.Format
-                        _chartParams.KeepRowsCalcMultVarDataType = _interactionFactors(1).Var.DataType
+                    If _keepMultVarCount > 0 Then
+                        _chartParams.KeepRowsCalcMultVar = _keepMultVarFactors(1).Var.VarNo
+                        _chartParams.KeepRowsCalcMultVarFormat = _keepMultVarFactors(1).Var.Format
+                        _chartParams.KeepRowsCalcMultVarDataType = _keepMultVarFactors(1).Var.DataType
                         _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, _lastColumn)
                     End If
 
                     _chartParams.KeepRowsCalcMultVal = _panelObjects(243).V(0)
-                    _baseLabel = StringTable.ReadString(946769) & _interactionFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcMultVal, _interactionFactors(1))
+                    _baseLabel = StringTable.ReadString(946769) & _keepMultVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcMultVal, _keepMultVarFactors(1))
                 End If
 
                 If _chartParams.CalcRows.RowKeepMethod = 2 Then
                     With _chartParams
                         .RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(244).V(0))
                     End With
-                    ReDim _responseFactors(1)
-                    Call ProcDataHelpers.InitializeFactors(_panelObjects(244).V(0), 0, 0, _replicateCount, _responseFactors)
+                    ReDim _removeMultVarFactors(1)
+                    Call ProcDataHelpers.InitializeFactors(_panelObjects(244).V(0), 0, 0, _removeMultVarCount, _removeMultVarFactors)
                     _removeMultLastRow = 0
-                    If _replicateCount > 0 Then
-                        _chartParams.RemoveRowsCalcMultVar = _responseFactors(1).Var.VarNo
-                        _chartParams.RemoveRowsCalcMultVarFormat = _responseFactors(1).Var.Format
-                        _chartParams.RemoveRowsCalcMultVarDataType = _responseFactors(1).Var.DataType
+                    If _removeMultVarCount > 0 Then
+                        _chartParams.RemoveRowsCalcMultVar = _removeMultVarFactors(1).Var.VarNo
+                        _chartParams.RemoveRowsCalcMultVarFormat = _removeMultVarFactors(1).Var.Format
+                        _chartParams.RemoveRowsCalcMultVarDataType = _removeMultVarFactors(1).Var.DataType
                         _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, _lastColumn)
                     End If
 
                     _chartParams.RemoveRowsCalcMultVal = _panelObjects(245).V(0)
-                    _baseLabel = StringTable.ReadString(946769) & _responseFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcMultVal, _responseFactors(1))
+                    _baseLabel = StringTable.ReadString(946769) & _removeMultVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcMultVal, _removeMultVarFactors(1))
 
                 End If
 
@@ -423,13 +423,13 @@ Namespace Reporting
             With _chartParams
                 .LabelVar = SpecParser.ParseSingleIndex(0, _panelObjects(2).V(0))
             End With
-            ReDim _primaryFactors(1)
-            Call ProcDataHelpers.InitializeFactors(_panelObjects(2).V(0), 0, 0, _numeratorDf, _primaryFactors)
+            ReDim _labelVarFactors(1)
+            Call ProcDataHelpers.InitializeFactors(_panelObjects(2).V(0), 0, 0, _labelVarCount, _labelVarFactors)
 
             _printWidth = 0
-            If _numeratorDf > 0 Then
-                _chartParams.LabelVar = _primaryFactors(1).Var.VarNo
-                _chartParams.LabelVarFormat = _primaryFactors(1).Var.Format
+            If _labelVarCount > 0 Then
+                _chartParams.LabelVar = _labelVarFactors(1).Var.VarNo
+                _chartParams.LabelVarFormat = _labelVarFactors(1).Var.Format
 
                 _printWidth = ProcDataHelpers.FindLastFilledRow(_chartParams.LabelVar, _lastColumn)
             End If
@@ -437,27 +437,27 @@ Namespace Reporting
             With _chartParams
                 .PointLabelVar = SpecParser.ParseSingleIndex(0, _panelObjects(228).V(0))
             End With
-            ReDim _columnFactors(1)
-            Call ProcDataHelpers.InitializeFactors(_panelObjects(228).V(0), 0, 0, _seasonIndex, _columnFactors)
+            ReDim _pointLabelVarFactors(1)
+            Call ProcDataHelpers.InitializeFactors(_panelObjects(228).V(0), 0, 0, _pointLabelVarCount, _pointLabelVarFactors)
 
             _pointLabelLastRow = 0
-            If _seasonIndex > 0 Then
-                _chartParams.PointLabelVar = _columnFactors(1).Var.VarNo
-                _chartParams.PointLabelVarFormat = _columnFactors(1).Var.Format
-                _chartParams.PointLabelVarDataType = _columnFactors(1).Var.DataType
+            If _pointLabelVarCount > 0 Then
+                _chartParams.PointLabelVar = _pointLabelVarFactors(1).Var.VarNo
+                _chartParams.PointLabelVarFormat = _pointLabelVarFactors(1).Var.Format
+                _chartParams.PointLabelVarDataType = _pointLabelVarFactors(1).Var.DataType
                 _pointLabelLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.PointLabelVar, _lastColumn)
             End If
 
             With _chartParams
                 .PointLabelUpperVar = SpecParser.ParseSingleIndex(0, _panelObjects(252).V(0))
             End With
-            ReDim _nestedFactors(1)
-            Call ProcDataHelpers.InitializeFactors(_panelObjects(252).V(0), 0, 0, _cycleCount, _nestedFactors)
+            ReDim _pointLabelUpperVarFactors(1)
+            Call ProcDataHelpers.InitializeFactors(_panelObjects(252).V(0), 0, 0, _pointLabelUpperVarCount, _pointLabelUpperVarFactors)
             _pointLabelUpperLastRow = 0
-            If _cycleCount > 0 Then
-                _chartParams.PointLabelUpperVar = _nestedFactors(1).Var.VarNo
-                _chartParams.PointLabelUpperVarFormat = _nestedFactors(1).Var.Format
-                _chartParams.PointLabelUpperVarDataType = _nestedFactors(1).Var.DataType
+            If _pointLabelUpperVarCount > 0 Then
+                _chartParams.PointLabelUpperVar = _pointLabelUpperVarFactors(1).Var.VarNo
+                _chartParams.PointLabelUpperVarFormat = _pointLabelUpperVarFactors(1).Var.Format
+                _chartParams.PointLabelUpperVarDataType = _pointLabelUpperVarFactors(1).Var.DataType
                 _pointLabelUpperLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.PointLabelUpperVar, _lastColumn)
             End If
 
@@ -490,7 +490,7 @@ Namespace Reporting
                 _columnWidth = _chartParams.NumVars + 1
                 _errorCode = _columnWidth
                 ReDim Preserve _factorLevels(_columnWidth)
-                _factorLevels(_columnWidth) = _primaryFactors(1)
+                _factorLevels(_columnWidth) = _labelVarFactors(1)
             Else
                 _columnWidth = _chartParams.NumVars
             End If
@@ -511,9 +511,9 @@ Namespace Reporting
 
                 ReDim Preserve _factorLevels(_columnWidth)
                 If _chartParams.PointLabelVar > 0 Then
-                    _factorLevels(_columnWidth) = _columnFactors(1)
+                    _factorLevels(_columnWidth) = _pointLabelVarFactors(1)
                 Else
-                    _factorLevels(_columnWidth) = _nestedFactors(1)
+                    _factorLevels(_columnWidth) = _pointLabelUpperVarFactors(1)
                 End If
             End If
 
@@ -657,13 +657,13 @@ Namespace Reporting
                     With _chartParams
                         .KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(221).V(0))
                     End With
-                    ReDim _randomFactors(1)
-                    Call ProcDataHelpers.InitializeFactors(_panelObjects(221).V(0), 0, 0, _autocorrelationLag, _randomFactors)
+                    ReDim _keepOneVarFactors(1)
+                    Call ProcDataHelpers.InitializeFactors(_panelObjects(221).V(0), 0, 0, _keepOneVarCount, _keepOneVarFactors)
                     _keepOneLastRow = 0
-                    If _autocorrelationLag > 0 Then
-                        _chartParams.KeepRowsCalcOneVar = _randomFactors(1).Var.VarNo
-                        _chartParams.KeepRowsCalcOneVarFormat = _randomFactors(1).Var.Format
-                        _chartParams.KeepRowsCalcOneVarDataType = _randomFactors(1).Var.DataType
+                    If _keepOneVarCount > 0 Then
+                        _chartParams.KeepRowsCalcOneVar = _keepOneVarFactors(1).Var.VarNo
+                        _chartParams.KeepRowsCalcOneVarFormat = _keepOneVarFactors(1).Var.Format
+                        _chartParams.KeepRowsCalcOneVarDataType = _keepOneVarFactors(1).Var.DataType
                         _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, _lastColumn)
                     End If
 
@@ -673,13 +673,13 @@ Namespace Reporting
                     With _chartParams
                         .RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(223).V(0))
                     End With
-                    ReDim _blockFactors(1)
-                    Call ProcDataHelpers.InitializeFactors(_panelObjects(223).V(0), 0, 0, _partitionCount, _blockFactors)
+                    ReDim _removeOneVarFactors(1)
+                    Call ProcDataHelpers.InitializeFactors(_panelObjects(223).V(0), 0, 0, _removeOneVarCount, _removeOneVarFactors)
                     _removeOneLastRow = 0
-                    If _partitionCount > 0 Then
-                        _chartParams.RemoveRowsCalcOneVar = _blockFactors(1).Var.VarNo
-                        _chartParams.RemoveRowsCalcOneVarFormat = _blockFactors(1).Var.Format
-                        _chartParams.RemoveRowsCalcOneVarDataType = _blockFactors(1).Var.DataType
+                    If _removeOneVarCount > 0 Then
+                        _chartParams.RemoveRowsCalcOneVar = _removeOneVarFactors(1).Var.VarNo
+                        _chartParams.RemoveRowsCalcOneVarFormat = _removeOneVarFactors(1).Var.Format
+                        _chartParams.RemoveRowsCalcOneVarDataType = _removeOneVarFactors(1).Var.DataType
                         _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, _lastColumn)
                     End If
 
@@ -693,10 +693,10 @@ Namespace Reporting
 
                         Case 4
                             _chartParams.CalcRows.RowKeepMethod = 1
-                            _baseLabel = StringTable.ReadString(946769) & _randomFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, _randomFactors(1))
+                            _baseLabel = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, _keepOneVarFactors(1))
                         Case 5
                             _chartParams.CalcRows.RowKeepMethod = 1
-                            _baseLabel = StringTable.ReadString(946769) & _blockFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, _blockFactors(1))
+                            _baseLabel = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
                     End Select
 
                 Else
@@ -711,9 +711,9 @@ Namespace Reporting
                         Case 3
                             _baseLabel = StringTable.ReadString(1018302) & _panelObjects(164).V(0) & StringTable.ReadString(946911)
                         Case 4
-                            _baseLabel = StringTable.ReadString(946769) & _randomFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, _randomFactors(1))
+                            _baseLabel = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, _keepOneVarFactors(1))
                         Case 5
-                            _baseLabel = StringTable.ReadString(946769) & _blockFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, _blockFactors(1))
+                            _baseLabel = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
                     End Select
 
                 End If
@@ -728,15 +728,15 @@ Namespace Reporting
                         ' Both passes read the stage variable from the same cell, 227.
                         .StageVar = SpecParser.ParseSingleIndex(0, _panelObjects(227).V(0))
                     End With
-                    ReDim _crossedFactors(1)
-                    Call ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _periodLength, _crossedFactors)
+                    ReDim _stageVarFactors(1)
+                    Call ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _stageVarCount, _stageVarFactors)
 
                     _stageLastRow = 0
 
-                    If _periodLength > 0 Then
-                        _chartParams.StageVar = _crossedFactors(1).Var.VarNo
-                        _chartParams.StageVarFormat = _crossedFactors(1).Var.Format
-                        _chartParams.StageVarDataType = _crossedFactors(1).Var.DataType
+                    If _stageVarCount > 0 Then
+                        _chartParams.StageVar = _stageVarFactors(1).Var.VarNo
+                        _chartParams.StageVarFormat = _stageVarFactors(1).Var.Format
+                        _chartParams.StageVarDataType = _stageVarFactors(1).Var.DataType
 
                         _stageLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, _lastColumn)
                     End If
@@ -754,36 +754,36 @@ Namespace Reporting
                     With _chartParams
                         .KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(247).V(0))
                     End With
-                    ReDim _interactionFactors(1)
-                    Call ProcDataHelpers.InitializeFactors(_panelObjects(247).V(0), 0, 0, _blockCount, _interactionFactors)
+                    ReDim _keepMultVarFactors(1)
+                    Call ProcDataHelpers.InitializeFactors(_panelObjects(247).V(0), 0, 0, _keepMultVarCount, _keepMultVarFactors)
 
                     _keepMultLastRow = 0
-                    If _blockCount > 0 Then
-                        _chartParams.KeepRowsCalcMultVar = _interactionFactors(1).Var.VarNo
-                        _chartParams.KeepRowsCalcMultVarFormat = _interactionFactors(1).Var.Format
-                        _chartParams.KeepRowsCalcMultVarDataType = _interactionFactors(1).Var.DataType
+                    If _keepMultVarCount > 0 Then
+                        _chartParams.KeepRowsCalcMultVar = _keepMultVarFactors(1).Var.VarNo
+                        _chartParams.KeepRowsCalcMultVarFormat = _keepMultVarFactors(1).Var.Format
+                        _chartParams.KeepRowsCalcMultVarDataType = _keepMultVarFactors(1).Var.DataType
                         _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, _lastColumn)
                     End If
 
                     _chartParams.KeepRowsCalcMultVal = _panelObjects(248).V(0)
-                    _baseLabel = StringTable.ReadString(946769) & _interactionFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcMultVal, _interactionFactors(1))
+                    _baseLabel = StringTable.ReadString(946769) & _keepMultVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcMultVal, _keepMultVarFactors(1))
                 End If
                 If _chartParams.CalcRows.RowKeepMethod = 2 Then
                     With _chartParams
                         .RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(249).V(0))
                     End With
-                    ReDim _responseFactors(1)
-                    Call ProcDataHelpers.InitializeFactors(_panelObjects(249).V(0), 0, 0, _replicateCount, _responseFactors)
+                    ReDim _removeMultVarFactors(1)
+                    Call ProcDataHelpers.InitializeFactors(_panelObjects(249).V(0), 0, 0, _removeMultVarCount, _removeMultVarFactors)
                     _removeMultLastRow = 0
-                    If _replicateCount > 0 Then
-                        _chartParams.RemoveRowsCalcMultVar = _responseFactors(1).Var.VarNo
-                        _chartParams.RemoveRowsCalcMultVarFormat = _responseFactors(1).Var.Format
-                        _chartParams.RemoveRowsCalcMultVarDataType = _responseFactors(1).Var.DataType
+                    If _removeMultVarCount > 0 Then
+                        _chartParams.RemoveRowsCalcMultVar = _removeMultVarFactors(1).Var.VarNo
+                        _chartParams.RemoveRowsCalcMultVarFormat = _removeMultVarFactors(1).Var.Format
+                        _chartParams.RemoveRowsCalcMultVarDataType = _removeMultVarFactors(1).Var.DataType
                         _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, _lastColumn)
                     End If
 
                     _chartParams.RemoveRowsCalcMultVal = _panelObjects(250).V(0)
-                    _baseLabel = StringTable.ReadString(946769) & _responseFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcMultVal, _responseFactors(1))
+                    _baseLabel = StringTable.ReadString(946769) & _removeMultVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcMultVal, _removeMultVarFactors(1))
                 End If
             End If
 

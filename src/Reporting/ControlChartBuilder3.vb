@@ -111,19 +111,19 @@ Partial Friend NotInheritable Class ControlChartBuilder3
 
     Dim _lambdaValue As Double
     Dim _kappaValue As Double
-    Dim _primaryFactors() As Factors.FactorType
-    Dim _secondaryFactors() As Factors.FactorType
-    Dim _rowFactors() As Factors.FactorType
-    Dim _columnFactors() As Factors.FactorType
-    Dim _nestedFactors() As Factors.FactorType
-    Dim _crossedFactors() As Factors.FactorType
+    Dim _labelVarFactors() As Factors.FactorType
+    Dim _respVarFactors() As Factors.FactorType
+    Dim _subgroupVarFactors() As Factors.FactorType
+    Dim _pointLabelVarFactors() As Factors.FactorType
+    Dim _pointLabelUpperVarFactors() As Factors.FactorType
+    Dim _stageVarFactors() As Factors.FactorType
     Dim _fixedFactors() As Factors.FactorType
-    Dim _randomFactors() As Factors.FactorType
-    Dim _blockFactors() As Factors.FactorType
+    Dim _keepOneVarFactors() As Factors.FactorType
+    Dim _removeOneVarFactors() As Factors.FactorType
     Dim _treatmentFactors() As Factors.FactorType
     Dim _covariateFactors() As Factors.FactorType
-    Dim _interactionFactors() As Factors.FactorType
-    Dim _responseFactors() As Factors.FactorType
+    Dim _keepMultVarFactors() As Factors.FactorType
+    Dim _removeMultVarFactors() As Factors.FactorType
     Dim _hiddenFactors() As Factors.FactorType
     Dim _allFactors() As Factors.FactorType
     Dim _minorScale As Double
@@ -177,7 +177,7 @@ Partial Friend NotInheritable Class ControlChartBuilder3
     Dim _residualValues() As Double
     Dim _fitIndex As Integer
     Dim _degreesOfFreedom As Integer
-    Dim _numeratorDf As Integer
+    Dim _labelVarCount As Integer
     Dim _denominatorDf As Integer
     Dim _pValueIndex As Integer
     Dim _testCaseIndex As Integer
@@ -185,19 +185,19 @@ Partial Friend NotInheritable Class ControlChartBuilder3
     Dim _levelCount As Integer
     Dim _lowerIndex As Integer
 
-    Dim _upperIndex As Integer
-    Dim _trendIndex As Integer
-    Dim _seasonIndex As Integer
-    Dim _cycleCount As Integer
-    Dim _periodLength As Integer
+    Dim _respVarCount As Integer
+    Dim _subgroupVarCount As Integer
+    Dim _pointLabelVarCount As Integer
+    Dim _pointLabelUpperVarCount As Integer
+    Dim _stageVarCount As Integer
 
     Dim _lagCount As Integer
-    Dim _autocorrelationLag As Integer
-    Dim _partitionCount As Integer
+    Dim _keepOneVarCount As Integer
+    Dim _removeOneVarCount As Integer
     Dim _clusterIndex As Integer
     Dim _stratumCount As Integer
-    Dim _blockCount As Integer
-    Dim _replicateCount As Integer
+    Dim _keepMultVarCount As Integer
+    Dim _removeMultVarCount As Integer
     Dim _bootstrapCount As Integer
     Dim _permutationCount As Integer
     Dim _isCalibrated As Boolean

@@ -120,7 +120,7 @@ Namespace Reporting
                             If _chartParams.PointLabelVar > 0 Then
                                 _subtitleText = CStr(_tableValues(_chartParams.PointLabelVar))
                                 If _subtitleText > "" Then
-                                    _exportFooters(_chartParams.obscount) = ProcDataHelpers.FormatValue(_subtitleText, _covariateFactors(1))
+                                    _exportFooters(_chartParams.obscount) = ProcDataHelpers.FormatValue(_subtitleText, _pointLabelVarFactors(1))
                                 Else
                                     _exportFooters(_chartParams.obscount) = ""
                                 End If

@@ -54,26 +54,26 @@ Namespace Reporting
 					' The parsed index is only a preliminary value. It is replaced by the resolved
 					' VarNo when the factor resolves, and _keepOneLastRow stays 0 when it does not.
 					_chartParams.KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, (_panelObjects(217).V)(0))
-					ReDim _rowFactors(1)
-					Call ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _maxSpacing, _rowFactors)
+					ReDim _keepOneVarFactors(1)
+					Call ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _keepOneVarCount, _keepOneVarFactors)
 					_keepOneLastRow = 0
-					If _maxSpacing > 0 Then
-						_chartParams.KeepRowsCalcOneVar = _rowFactors(1).Var.VarNo
-						_chartParams.KeepRowsCalcOneVarFormat = _rowFactors(1).Var.Format
-						_chartParams.KeepRowsCalcOneVarDataType = _rowFactors(1).Var.DataType
+					If _keepOneVarCount > 0 Then
+						_chartParams.KeepRowsCalcOneVar = _keepOneVarFactors(1).Var.VarNo
+						_chartParams.KeepRowsCalcOneVarFormat = _keepOneVarFactors(1).Var.Format
+						_chartParams.KeepRowsCalcOneVarDataType = _keepOneVarFactors(1).Var.DataType
 						_keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, _printHeight)
 					End If
 					_chartParams.KeepRowsCalcOneVal = _panelObjects(218).V(0)
 				End If
 				If _chartParams.CalcRows.Method = 5 Then
 					_chartParams.RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, (_panelObjects(219).V)(0))
-					ReDim _columnFactors(1)
-					Call ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _fillMode, _columnFactors)
+					ReDim _removeOneVarFactors(1)
+					Call ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _removeOneVarCount, _removeOneVarFactors)
 					_removeOneLastRow = 0
-					If _fillMode > 0 Then
-						_chartParams.RemoveRowsCalcOneVar = _columnFactors(1).Var.VarNo
-						_chartParams.RemoveRowsCalcOneVarFormat = _columnFactors(1).Var.Format
-						_chartParams.RemoveRowsCalcOneVarDataType = _columnFactors(1).Var.DataType
+					If _removeOneVarCount > 0 Then
+						_chartParams.RemoveRowsCalcOneVar = _removeOneVarFactors(1).Var.VarNo
+						_chartParams.RemoveRowsCalcOneVarFormat = _removeOneVarFactors(1).Var.Format
+						_chartParams.RemoveRowsCalcOneVarDataType = _removeOneVarFactors(1).Var.DataType
 						_removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, _printHeight)
 					End If
 					_chartParams.RemoveRowsCalcOneVal = _panelObjects(220).V(0)
@@ -84,23 +84,23 @@ Namespace Reporting
 					Case 0 To 3
 					Case 4
 						_chartParams.CalcRows.RowKeepMethod = 1
-						_statusMessage = StringTable.ReadString(946769) + _rowFactors(1).VarNameLabel + StringTable.ReadString(946784) + ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, _rowFactors(1))
+						_statusMessage = StringTable.ReadString(946769) + _keepOneVarFactors(1).VarNameLabel + StringTable.ReadString(946784) + ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, _keepOneVarFactors(1))
 					Case 5
 						_chartParams.CalcRows.RowKeepMethod = 1
-						_statusMessage = StringTable.ReadString(946769) + _columnFactors(1).VarNameLabel + StringTable.ReadString(946801) + ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, _columnFactors(1))
+						_statusMessage = StringTable.ReadString(946769) + _removeOneVarFactors(1).VarNameLabel + StringTable.ReadString(946801) + ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
 					Case Else
 				End Select
 			Else
 				_chartParams.CalcRows.RowKeepMethod = _panelObjects(241).V(0)
 				If _chartParams.StagesSpecType = 0 Then
 					_chartParams.StageVar = SpecParser.ParseSingleIndex(0, (_panelObjects(227).V)(0))
-					ReDim _interactionFactors(1)
-					Call ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _runCount, _interactionFactors)
+					ReDim _stageVarFactors(1)
+					Call ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _stageVarCount, _stageVarFactors)
 					_stageLastRow = 0
-					If _runCount > 0 Then
-						_chartParams.StageVar = _interactionFactors(1).Var.VarNo
-						_chartParams.StageVarFormat = _interactionFactors(1).Var.Format
-						_chartParams.StageVarDataType = _interactionFactors(1).Var.DataType
+					If _stageVarCount > 0 Then
+						_chartParams.StageVar = _stageVarFactors(1).Var.VarNo
+						_chartParams.StageVarFormat = _stageVarFactors(1).Var.Format
+						_chartParams.StageVarDataType = _stageVarFactors(1).Var.DataType
 						_stageLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, _printHeight)
 					End If
 					' Method 7 marks stages taken from a stage variable, and method 6 marks stages
@@ -114,31 +114,31 @@ Namespace Reporting
 				' default stage status message.
 				If _chartParams.CalcRows.RowKeepMethod = 1 Then
 					_chartParams.KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, (_panelObjects(242).V)(0))
-					ReDim _blockFactors(1)
-					Call ProcDataHelpers.InitializeFactors(_panelObjects(242).V(0), 0, 0, _blurRadius, _blockFactors)
+					ReDim _keepMultVarFactors(1)
+					Call ProcDataHelpers.InitializeFactors(_panelObjects(242).V(0), 0, 0, _keepMultVarCount, _keepMultVarFactors)
 					_keepMultLastRow = 0
-					If _blurRadius > 0 Then
-						_chartParams.KeepRowsCalcMultVar = _blockFactors(1).Var.VarNo
-						_chartParams.KeepRowsCalcMultVarFormat = _blockFactors(1).Var.Format
-						_chartParams.KeepRowsCalcMultVarDataType = _blockFactors(1).Var.DataType
+					If _keepMultVarCount > 0 Then
+						_chartParams.KeepRowsCalcMultVar = _keepMultVarFactors(1).Var.VarNo
+						_chartParams.KeepRowsCalcMultVarFormat = _keepMultVarFactors(1).Var.Format
+						_chartParams.KeepRowsCalcMultVarDataType = _keepMultVarFactors(1).Var.DataType
 						_keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, _printHeight)
 					End If
 					_chartParams.KeepRowsCalcMultVal = _panelObjects(243).V(0)
-					_statusMessage = StringTable.ReadString(946769) + _blockFactors(1).VarNameLabel + StringTable.ReadString(946784) + ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcMultVal, _blockFactors(1))
+					_statusMessage = StringTable.ReadString(946769) + _keepMultVarFactors(1).VarNameLabel + StringTable.ReadString(946784) + ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcMultVal, _keepMultVarFactors(1))
 				End If
 				If _chartParams.CalcRows.RowKeepMethod = 2 Then
 					_chartParams.RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, (_panelObjects(244).V)(0))
-					ReDim _nestFactors(1)
-					Call ProcDataHelpers.InitializeFactors(_panelObjects(244).V(0), 0, 0, _tileSize, _nestFactors)
+					ReDim _removeMultVarFactors(1)
+					Call ProcDataHelpers.InitializeFactors(_panelObjects(244).V(0), 0, 0, _removeMultVarCount, _removeMultVarFactors)
 					_removeMultLastRow = 0
-					If _tileSize > 0 Then
-						_chartParams.RemoveRowsCalcMultVar = _nestFactors(1).Var.VarNo
-						_chartParams.RemoveRowsCalcMultVarFormat = _nestFactors(1).Var.Format
-						_chartParams.RemoveRowsCalcMultVarDataType = _nestFactors(1).Var.DataType
+					If _removeMultVarCount > 0 Then
+						_chartParams.RemoveRowsCalcMultVar = _removeMultVarFactors(1).Var.VarNo
+						_chartParams.RemoveRowsCalcMultVarFormat = _removeMultVarFactors(1).Var.Format
+						_chartParams.RemoveRowsCalcMultVarDataType = _removeMultVarFactors(1).Var.DataType
 						_removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, _printHeight)
 					End If
 					_chartParams.RemoveRowsCalcMultVal = _panelObjects(245).V(0)
-					_statusMessage = StringTable.ReadString(946769) + _nestFactors(1).VarNameLabel + StringTable.ReadString(946801) + ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcMultVal, _nestFactors(1))
+					_statusMessage = StringTable.ReadString(946769) + _removeMultVarFactors(1).VarNameLabel + StringTable.ReadString(946801) + ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcMultVal, _removeMultVarFactors(1))
 				End If
 			End If
 
@@ -234,21 +234,21 @@ Namespace Reporting
 				_errorMessage = StringTable.ReadString(1403478)
 				GoTo skip
 			End If
-			Call ProcDataHelpers.InitializeFactors(_panelObjects(3).V(0), 0, 0, _modeIndex, _secondaryFactors)
-			If _modeIndex > 0 Then
+			Call ProcDataHelpers.InitializeFactors(_panelObjects(3).V(0), 0, 0, _labelVarCount, _secondaryFactors)
+			If _labelVarCount > 0 Then
 				_chartParams.LabelVar = _secondaryFactors(1).Var.VarNo
 				_chartParams.LabelVarFormat = _secondaryFactors(1).Var.Format
 				_labelLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.LabelVar, _printHeight)
 				Call ChartHelpers.PollForCancel()
 			End If
 			_chartParams.PointLabelVar = SpecParser.ParseSingleIndex(0, (_panelObjects(228).V)(0))
-			ReDim _covariateFactors(1)
-			Call ProcDataHelpers.InitializeFactors(_panelObjects(228).V(0), 0, 0, _baselineIndex, _covariateFactors)
+			ReDim _pointLabelVarFactors(1)
+			Call ProcDataHelpers.InitializeFactors(_panelObjects(228).V(0), 0, 0, _pointLabelVarCount, _pointLabelVarFactors)
 			_pointLabelLastRow = 0
-			If _baselineIndex > 0 Then
-				_chartParams.PointLabelVar = _covariateFactors(1).Var.VarNo
-				_chartParams.PointLabelVarFormat = _covariateFactors(1).Var.Format
-				_chartParams.PointLabelVarDataType = _covariateFactors(1).Var.DataType
+			If _pointLabelVarCount > 0 Then
+				_chartParams.PointLabelVar = _pointLabelVarFactors(1).Var.VarNo
+				_chartParams.PointLabelVarFormat = _pointLabelVarFactors(1).Var.Format
+				_chartParams.PointLabelVarDataType = _pointLabelVarFactors(1).Var.DataType
 				_pointLabelLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.PointLabelVar, _printHeight)
 			End If
 			If _chartParams.NumVars < 1 Then
@@ -279,7 +279,7 @@ Namespace Reporting
 				_flagMask = _chartParams.NumVars + 2
 				_sessionId = _flagMask
 				ReDim Preserve _primaryFactors(_flagMask)
-				_primaryFactors(_flagMask) = _covariateFactors(1)
+				_primaryFactors(_flagMask) = _pointLabelVarFactors(1)
 			End If
 
 			ReDim _labelValues(_flagMask), _exportHeaders(_flagMask)
@@ -354,26 +354,26 @@ Namespace Reporting
 			If _chartParams.StageType = 0 Then
 				If _chartParams.CalcRows.Method = 4 Then
 					_chartParams.KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, (_panelObjects(221).V)(0))
-					ReDim _rowFactors(1)
-					Call ProcDataHelpers.InitializeFactors(_panelObjects(221).V(0), 0, 0, _maxSpacing, _rowFactors)
+					ReDim _keepOneVarFactors(1)
+					Call ProcDataHelpers.InitializeFactors(_panelObjects(221).V(0), 0, 0, _keepOneVarCount, _keepOneVarFactors)
 					_keepOneLastRow = 0
-					If _maxSpacing > 0 Then
-						_chartParams.KeepRowsCalcOneVar = _rowFactors(1).Var.VarNo
-						_chartParams.KeepRowsCalcOneVarFormat = _rowFactors(1).Var.Format
-						_chartParams.KeepRowsCalcOneVarDataType = _rowFactors(1).Var.DataType
+					If _keepOneVarCount > 0 Then
+						_chartParams.KeepRowsCalcOneVar = _keepOneVarFactors(1).Var.VarNo
+						_chartParams.KeepRowsCalcOneVarFormat = _keepOneVarFactors(1).Var.Format
+						_chartParams.KeepRowsCalcOneVarDataType = _keepOneVarFactors(1).Var.DataType
 						_keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, _printHeight)
 					End If
 					_chartParams.KeepRowsCalcOneVal = _panelObjects(222).V(0)
 				End If
 				If _chartParams.CalcRows.Method = 5 Then
 					_chartParams.RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, (_panelObjects(223).V)(0))
-					ReDim _columnFactors(1)
-					Call ProcDataHelpers.InitializeFactors(_panelObjects(223).V(0), 0, 0, _fillMode, _columnFactors)
+					ReDim _removeOneVarFactors(1)
+					Call ProcDataHelpers.InitializeFactors(_panelObjects(223).V(0), 0, 0, _removeOneVarCount, _removeOneVarFactors)
 					_removeOneLastRow = 0
-					If _fillMode > 0 Then
-						_chartParams.RemoveRowsCalcOneVar = _columnFactors(1).Var.VarNo
-						_chartParams.RemoveRowsCalcOneVarFormat = _columnFactors(1).Var.Format
-						_chartParams.RemoveRowsCalcOneVarDataType = _columnFactors(1).Var.DataType
+					If _removeOneVarCount > 0 Then
+						_chartParams.RemoveRowsCalcOneVar = _removeOneVarFactors(1).Var.VarNo
+						_chartParams.RemoveRowsCalcOneVarFormat = _removeOneVarFactors(1).Var.Format
+						_chartParams.RemoveRowsCalcOneVarDataType = _removeOneVarFactors(1).Var.DataType
 						_removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, _printHeight)
 					End If
 					_chartParams.RemoveRowsCalcOneVal = _panelObjects(224).V(0)
@@ -382,23 +382,23 @@ Namespace Reporting
 					Case 0 To 3
 					Case 4
 						_chartParams.CalcRows.RowKeepMethod = 1
-						_statusMessage = StringTable.ReadString(946769) + _rowFactors(1).VarNameLabel + StringTable.ReadString(946784) + ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, _rowFactors(1))
+						_statusMessage = StringTable.ReadString(946769) + _keepOneVarFactors(1).VarNameLabel + StringTable.ReadString(946784) + ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, _keepOneVarFactors(1))
 					Case 5
 						_chartParams.CalcRows.RowKeepMethod = 1
-						_statusMessage = StringTable.ReadString(946769) + _columnFactors(1).VarNameLabel + StringTable.ReadString(946801) + ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, _columnFactors(1))
+						_statusMessage = StringTable.ReadString(946769) + _removeOneVarFactors(1).VarNameLabel + StringTable.ReadString(946801) + ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
 					Case Else
 				End Select
 			Else
 				_chartParams.CalcRows.RowKeepMethod = _panelObjects(246).V(0)
 				If _chartParams.StagesSpecType = 0 Then
 					_chartParams.StageVar = SpecParser.ParseSingleIndex(0, (_panelObjects(227).V)(0))
-					ReDim _interactionFactors(1)
-					Call ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _runCount, _interactionFactors)
+					ReDim _stageVarFactors(1)
+					Call ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _stageVarCount, _stageVarFactors)
 					_stageLastRow = 0
-					If _runCount > 0 Then
-						_chartParams.StageVar = _interactionFactors(1).Var.VarNo
-						_chartParams.StageVarFormat = _interactionFactors(1).Var.Format
-						_chartParams.StageVarDataType = _interactionFactors(1).Var.DataType
+					If _stageVarCount > 0 Then
+						_chartParams.StageVar = _stageVarFactors(1).Var.VarNo
+						_chartParams.StageVarFormat = _stageVarFactors(1).Var.Format
+						_chartParams.StageVarDataType = _stageVarFactors(1).Var.DataType
 						_stageLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, _printHeight)
 					End If
 					_chartParams.CalcRows.Method = 7
@@ -408,31 +408,31 @@ Namespace Reporting
 				_statusMessage = StringTable.ReadString(1280456)
 				If _chartParams.CalcRows.RowKeepMethod = 1 Then
 					_chartParams.KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, (_panelObjects(247).V)(0))
-					ReDim _blockFactors(1)
-					Call ProcDataHelpers.InitializeFactors(_panelObjects(247).V(0), 0, 0, _blurRadius, _blockFactors)
+					ReDim _keepMultVarFactors(1)
+					Call ProcDataHelpers.InitializeFactors(_panelObjects(247).V(0), 0, 0, _keepMultVarCount, _keepMultVarFactors)
 					_keepMultLastRow = 0
-					If _blurRadius > 0 Then
-						_chartParams.KeepRowsCalcMultVar = _blockFactors(1).Var.VarNo
-						_chartParams.KeepRowsCalcMultVarFormat = _blockFactors(1).Var.Format
-						_chartParams.KeepRowsCalcMultVarDataType = _blockFactors(1).Var.DataType
+					If _keepMultVarCount > 0 Then
+						_chartParams.KeepRowsCalcMultVar = _keepMultVarFactors(1).Var.VarNo
+						_chartParams.KeepRowsCalcMultVarFormat = _keepMultVarFactors(1).Var.Format
+						_chartParams.KeepRowsCalcMultVarDataType = _keepMultVarFactors(1).Var.DataType
 						_keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, _printHeight)
 					End If
 					_chartParams.KeepRowsCalcMultVal = _panelObjects(248).V(0)
-					_statusMessage = StringTable.ReadString(946769) + _blockFactors(1).VarNameLabel + StringTable.ReadString(946784) + ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcMultVal, _blockFactors(1))
+					_statusMessage = StringTable.ReadString(946769) + _keepMultVarFactors(1).VarNameLabel + StringTable.ReadString(946784) + ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcMultVal, _keepMultVarFactors(1))
 				End If
 				If _chartParams.CalcRows.RowKeepMethod = 2 Then
 					_chartParams.RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, (_panelObjects(249).V)(0))
-					ReDim _nestFactors(1)
-					Call ProcDataHelpers.InitializeFactors(_panelObjects(249).V(0), 0, 0, _tileSize, _nestFactors)
+					ReDim _removeMultVarFactors(1)
+					Call ProcDataHelpers.InitializeFactors(_panelObjects(249).V(0), 0, 0, _removeMultVarCount, _removeMultVarFactors)
 					_removeMultLastRow = 0
-					If _tileSize > 0 Then
-						_chartParams.RemoveRowsCalcMultVar = _nestFactors(1).Var.VarNo
-						_chartParams.RemoveRowsCalcMultVarFormat = _nestFactors(1).Var.Format
-						_chartParams.RemoveRowsCalcMultVarDataType = _nestFactors(1).Var.DataType
+					If _removeMultVarCount > 0 Then
+						_chartParams.RemoveRowsCalcMultVar = _removeMultVarFactors(1).Var.VarNo
+						_chartParams.RemoveRowsCalcMultVarFormat = _removeMultVarFactors(1).Var.Format
+						_chartParams.RemoveRowsCalcMultVarDataType = _removeMultVarFactors(1).Var.DataType
 						_removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, _printHeight)
 					End If
 					_chartParams.RemoveRowsCalcMultVal = _panelObjects(250).V(0)
-					_statusMessage = StringTable.ReadString(946769) + _nestFactors(1).VarNameLabel + StringTable.ReadString(946801) + ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcMultVal, _nestFactors(1))
+					_statusMessage = StringTable.ReadString(946769) + _removeMultVarFactors(1).VarNameLabel + StringTable.ReadString(946801) + ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcMultVal, _removeMultVarFactors(1))
 				End If
 			End If
 			' The second pass always runs with FixedMeanInt 1, whatever the panel chose for the

@@ -67,7 +67,7 @@ Partial Friend NotInheritable Class ControlChartBuilder4
   Dim _typeCode As Integer
   Dim _statusCode As Integer
   Dim _errorCode As Integer
-  Dim _modeIndex As Integer
+  Dim _labelVarCount As Integer
   Dim _revision As Integer
   Dim _errorMessage As String
   Dim _printWidth As Integer
@@ -151,12 +151,12 @@ Partial Friend NotInheritable Class ControlChartBuilder4
   Dim _isDirty As Boolean
   Dim _stageLastRow As Integer
   Dim _statusMessage As String
-  Dim _rowFactors() As Factors.FactorType
-  Dim _columnFactors() As Factors.FactorType
+  Dim _keepOneVarFactors() As Factors.FactorType
+  Dim _removeOneVarFactors() As Factors.FactorType
   Dim _layerFactors() As Factors.FactorType
   Dim _levelFactors() As Factors.FactorType
-  Dim _blockFactors() As Factors.FactorType
-  Dim _nestFactors() As Factors.FactorType
+  Dim _keepMultVarFactors() As Factors.FactorType
+  Dim _removeMultVarFactors() As Factors.FactorType
   Dim _crossFactors() As Factors.FactorType
   Dim _extraFactors() As Factors.FactorType
   Dim _keepOneLastRow As Integer
@@ -167,21 +167,21 @@ Partial Friend NotInheritable Class ControlChartBuilder4
   Dim _removeMultLastRow As Integer
   Dim _gapSize As Integer
   Dim _minSpacing As Integer
-  Dim _maxSpacing As Integer
-  Dim _fillMode As Integer
+  Dim _keepOneVarCount As Integer
+  Dim _removeOneVarCount As Integer
   Dim _strokeWidth As Integer
   Dim _shadowOffset As Integer
-  Dim _blurRadius As Integer
-  Dim _tileSize As Integer
+  Dim _keepMultVarCount As Integer
+  Dim _removeMultVarCount As Integer
   Dim _gridRows As Integer
   Dim _gridCols As Integer
-  Dim _interactionFactors() As Factors.FactorType
-  Dim _runCount As Integer
+  Dim _stageVarFactors() As Factors.FactorType
+  Dim _stageVarCount As Integer
   Dim _residuals() As Double
   Dim _iterationLimit As Integer
   Dim _toleranceDigits As Integer
-  Dim _covariateFactors() As Factors.FactorType
-  Dim _baselineIndex As Integer
+  Dim _pointLabelVarFactors() As Factors.FactorType
+  Dim _pointLabelVarCount As Integer
   Dim _pointLabelLastRow As Integer
   Dim _exportHeaders() As String
   Dim _exportFooters() As String
