@@ -182,7 +182,7 @@ Partial Friend NotInheritable Class FitReportWriter2
 						' -1.7E+308 marks a missing value. Rows with a missing Y or residual, or a
 						' non-positive SlopePctErr, are skipped, which also keeps the division
 						' below from using zero. KeptCount counts only the kept rows, so only
-						' Slw(1..Num1) is filled and passed on.
+						' Slw(1..KeptCount) is filled and passed on.
 						YH2 = -1.7E+308
 						If (Fit2Mdls(I).YTran(Fit2Mdls(I).Row1) <> -1.7E+308) And (RsdRaw <> -1.7E+308) And (SlopePctErr > 0.0#) Then
 							YH2 = Fit2Mdls(I).YTran(Fit2Mdls(I).Row1) - RsdRaw
