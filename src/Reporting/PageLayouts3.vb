@@ -289,580 +289,580 @@ Module PageLayouts3
 				' caption slot, 132.
 				H(124) = d.BuildSpacer(-6)
 
-				Dim nx(4) As Integer
-				nx(0) = 202
-				nx(1) = 92
-				nx(2) = 75
-				nx(3) = 75
-				nx(4) = 75
+				Dim captionWidths(4) As Integer
+				captionWidths(0) = 202
+				captionWidths(1) = 92
+				captionWidths(2) = 75
+				captionWidths(3) = 75
+				captionWidths(4) = 75
 				' This is the first caption slot, and AddCaptionRow advances it by five for every
 				' row. Every other H index used on this page must stay below 132. The highest
 				' other index here is 126.
-				Dim i As Integer = 132
-				Dim obj202() As String
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(294553)
-				obj202(1) = StringTable.ReadString(623568)
-				obj202(2) = StringTable.ReadString(207229)
-				obj202(3) = StringTable.ReadString(11769)
-				obj202(4) = StringTable.ReadString(671639)
+				Dim captionSlot As Integer = 132
+				Dim rowCaptions() As String
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(294553)
+				rowCaptions(1) = StringTable.ReadString(623568)
+				rowCaptions(2) = StringTable.ReadString(207229)
+				rowCaptions(3) = StringTable.ReadString(11769)
+				rowCaptions(4) = StringTable.ReadString(671639)
 
 				' With widths 202, 92, 75, 75, 75 the five captions sit at x = 202, 294, 369, 444
 				' and 519. Each cell is placed at the running total that includes its own width.
-				AddCaptionRow(i, nx, obj202, d, H)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(671654)
-				obj202(1) = StringTable.ReadString(18406)
-				obj202(2) = StringTable.ReadString(671659)
-				obj202(3) = StringTable.ReadString(95152)
-				obj202(4) = StringTable.ReadString(671670)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(671654)
+				rowCaptions(1) = StringTable.ReadString(18406)
+				rowCaptions(2) = StringTable.ReadString(671659)
+				rowCaptions(3) = StringTable.ReadString(95152)
+				rowCaptions(4) = StringTable.ReadString(671670)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(671681)
-				obj202(1) = StringTable.ReadString(18939)
-				obj202(2) = StringTable.ReadString(671686)
-				obj202(3) = StringTable.ReadString(92010)
-				obj202(4) = StringTable.ReadString(671697)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(671681)
+				rowCaptions(1) = StringTable.ReadString(18939)
+				rowCaptions(2) = StringTable.ReadString(671686)
+				rowCaptions(3) = StringTable.ReadString(92010)
+				rowCaptions(4) = StringTable.ReadString(671697)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(671708)
-				obj202(1) = StringTable.ReadString(24363)
-				obj202(2) = StringTable.ReadString(671713)
-				obj202(3) = StringTable.ReadString(94666)
-				obj202(4) = StringTable.ReadString(671724)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(671708)
+				rowCaptions(1) = StringTable.ReadString(24363)
+				rowCaptions(2) = StringTable.ReadString(671713)
+				rowCaptions(3) = StringTable.ReadString(94666)
+				rowCaptions(4) = StringTable.ReadString(671724)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(671735)
-				obj202(1) = StringTable.ReadString(24135)
-				obj202(2) = StringTable.ReadString(671740)
-				obj202(3) = StringTable.ReadString(3157)
-				obj202(4) = StringTable.ReadString(671751)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(671735)
+				rowCaptions(1) = StringTable.ReadString(24135)
+				rowCaptions(2) = StringTable.ReadString(671740)
+				rowCaptions(3) = StringTable.ReadString(3157)
+				rowCaptions(4) = StringTable.ReadString(671751)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(671762)
-				obj202(1) = StringTable.ReadString(20488)
-				obj202(2) = StringTable.ReadString(671767)
-				obj202(3) = StringTable.ReadString(99238)
-				obj202(4) = StringTable.ReadString(671778)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(671762)
+				rowCaptions(1) = StringTable.ReadString(20488)
+				rowCaptions(2) = StringTable.ReadString(671767)
+				rowCaptions(3) = StringTable.ReadString(99238)
+				rowCaptions(4) = StringTable.ReadString(671778)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(671789)
-				obj202(1) = StringTable.ReadString(23789)
-				obj202(2) = StringTable.ReadString(671794)
-				obj202(3) = StringTable.ReadString(98478)
-				obj202(4) = StringTable.ReadString(671805)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(671789)
+				rowCaptions(1) = StringTable.ReadString(23789)
+				rowCaptions(2) = StringTable.ReadString(671794)
+				rowCaptions(3) = StringTable.ReadString(98478)
+				rowCaptions(4) = StringTable.ReadString(671805)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				nx(0) = 202
-				nx(1) = 92
-				nx(2) = 75
-				nx(3) = 75
-				nx(4) = 75
+				captionWidths(0) = 202
+				captionWidths(1) = 92
+				captionWidths(2) = 75
+				captionWidths(3) = 75
+				captionWidths(4) = 75
 
-				ReDim obj202(4)
+				ReDim rowCaptions(4)
 				' Empty captions still build a label and use up a slot. That keeps every row at
 				' five slots, and the 35-slot blocks above depend on it.
-				obj202(0) = ""
-				obj202(1) = ""
-				obj202(2) = StringTable.ReadString(294553)
-				obj202(3) = ""
-				obj202(4) = ""
-				AddCaptionRow(i, nx, obj202, d, H)
+				rowCaptions(0) = ""
+				rowCaptions(1) = ""
+				rowCaptions(2) = StringTable.ReadString(294553)
+				rowCaptions(3) = ""
+				rowCaptions(4) = ""
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(671816)
-				obj202(1) = ""
-				obj202(2) = StringTable.ReadString(671654)
-				obj202(3) = StringTable.ReadString(671681)
-				obj202(4) = StringTable.ReadString(671708)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(671816)
+				rowCaptions(1) = ""
+				rowCaptions(2) = StringTable.ReadString(671654)
+				rowCaptions(3) = StringTable.ReadString(671681)
+				rowCaptions(4) = StringTable.ReadString(671708)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(671841)
-				obj202(1) = StringTable.ReadString(207229)
-				obj202(2) = StringTable.ReadString(671854)
-				obj202(3) = StringTable.ReadString(671865)
-				obj202(4) = StringTable.ReadString(671876)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(671841)
+				rowCaptions(1) = StringTable.ReadString(207229)
+				rowCaptions(2) = StringTable.ReadString(671854)
+				rowCaptions(3) = StringTable.ReadString(671865)
+				rowCaptions(4) = StringTable.ReadString(671876)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = ""
-				obj202(1) = StringTable.ReadString(671639)
-				obj202(2) = StringTable.ReadString(671887)
-				obj202(3) = StringTable.ReadString(671898)
-				obj202(4) = StringTable.ReadString(671909)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = ""
+				rowCaptions(1) = StringTable.ReadString(671639)
+				rowCaptions(2) = StringTable.ReadString(671887)
+				rowCaptions(3) = StringTable.ReadString(671898)
+				rowCaptions(4) = StringTable.ReadString(671909)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(671920)
-				obj202(1) = StringTable.ReadString(207229)
-				obj202(2) = StringTable.ReadString(671933)
-				obj202(3) = StringTable.ReadString(671944)
-				obj202(4) = StringTable.ReadString(671955)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(671920)
+				rowCaptions(1) = StringTable.ReadString(207229)
+				rowCaptions(2) = StringTable.ReadString(671933)
+				rowCaptions(3) = StringTable.ReadString(671944)
+				rowCaptions(4) = StringTable.ReadString(671955)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = ""
-				obj202(1) = StringTable.ReadString(671639)
-				obj202(2) = StringTable.ReadString(671966)
-				obj202(3) = StringTable.ReadString(671977)
-				obj202(4) = StringTable.ReadString(671988)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = ""
+				rowCaptions(1) = StringTable.ReadString(671639)
+				rowCaptions(2) = StringTable.ReadString(671966)
+				rowCaptions(3) = StringTable.ReadString(671977)
+				rowCaptions(4) = StringTable.ReadString(671988)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(671999)
-				obj202(1) = StringTable.ReadString(207229)
-				obj202(2) = StringTable.ReadString(672012)
-				obj202(3) = StringTable.ReadString(672023)
-				obj202(4) = StringTable.ReadString(672034)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(671999)
+				rowCaptions(1) = StringTable.ReadString(207229)
+				rowCaptions(2) = StringTable.ReadString(672012)
+				rowCaptions(3) = StringTable.ReadString(672023)
+				rowCaptions(4) = StringTable.ReadString(672034)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				nx(0) = 202
-				nx(1) = 92
-				nx(2) = 75
-				nx(3) = 75
-				nx(4) = 75
+				captionWidths(0) = 202
+				captionWidths(1) = 92
+				captionWidths(2) = 75
+				captionWidths(3) = 75
+				captionWidths(4) = 75
 
-				ReDim obj202(4)
-				obj202(0) = ""
-				obj202(1) = ""
-				obj202(2) = StringTable.ReadString(672045)
-				obj202(3) = ""
-				obj202(4) = ""
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = ""
+				rowCaptions(1) = ""
+				rowCaptions(2) = StringTable.ReadString(672045)
+				rowCaptions(3) = ""
+				rowCaptions(4) = ""
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(294553)
-				obj202(1) = ""
-				obj202(2) = StringTable.ReadString(671841)
-				obj202(3) = StringTable.ReadString(671920)
-				obj202(4) = StringTable.ReadString(671999)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(294553)
+				rowCaptions(1) = ""
+				rowCaptions(2) = StringTable.ReadString(671841)
+				rowCaptions(3) = StringTable.ReadString(671920)
+				rowCaptions(4) = StringTable.ReadString(671999)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(671654)
-				obj202(1) = StringTable.ReadString(207229)
-				obj202(2) = StringTable.ReadString(671854)
-				obj202(3) = StringTable.ReadString(671686)
-				obj202(4) = StringTable.ReadString(672076)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(671654)
+				rowCaptions(1) = StringTable.ReadString(207229)
+				rowCaptions(2) = StringTable.ReadString(671854)
+				rowCaptions(3) = StringTable.ReadString(671686)
+				rowCaptions(4) = StringTable.ReadString(672076)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = ""
-				obj202(1) = StringTable.ReadString(671639)
-				obj202(2) = StringTable.ReadString(672087)
-				obj202(3) = StringTable.ReadString(672098)
-				obj202(4) = StringTable.ReadString(672109)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = ""
+				rowCaptions(1) = StringTable.ReadString(671639)
+				rowCaptions(2) = StringTable.ReadString(672087)
+				rowCaptions(3) = StringTable.ReadString(672098)
+				rowCaptions(4) = StringTable.ReadString(672109)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(671681)
-				obj202(1) = StringTable.ReadString(207229)
-				obj202(2) = StringTable.ReadString(671933)
-				obj202(3) = StringTable.ReadString(671944)
-				obj202(4) = StringTable.ReadString(671955)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(671681)
+				rowCaptions(1) = StringTable.ReadString(207229)
+				rowCaptions(2) = StringTable.ReadString(671933)
+				rowCaptions(3) = StringTable.ReadString(671944)
+				rowCaptions(4) = StringTable.ReadString(671955)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = ""
-				obj202(1) = StringTable.ReadString(671639)
-				obj202(2) = StringTable.ReadString(672120)
-				obj202(3) = StringTable.ReadString(672131)
-				obj202(4) = StringTable.ReadString(672142)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = ""
+				rowCaptions(1) = StringTable.ReadString(671639)
+				rowCaptions(2) = StringTable.ReadString(672120)
+				rowCaptions(3) = StringTable.ReadString(672131)
+				rowCaptions(4) = StringTable.ReadString(672142)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(671708)
-				obj202(1) = StringTable.ReadString(207229)
-				obj202(2) = StringTable.ReadString(672012)
-				obj202(3) = StringTable.ReadString(672023)
-				obj202(4) = StringTable.ReadString(672034)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(671708)
+				rowCaptions(1) = StringTable.ReadString(207229)
+				rowCaptions(2) = StringTable.ReadString(672012)
+				rowCaptions(3) = StringTable.ReadString(672023)
+				rowCaptions(4) = StringTable.ReadString(672034)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				nx(0) = 202
-				nx(1) = 92
-				nx(2) = 75
-				nx(3) = 75
-				nx(4) = 75
+				captionWidths(0) = 202
+				captionWidths(1) = 92
+				captionWidths(2) = 75
+				captionWidths(3) = 75
+				captionWidths(4) = 75
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(672153)
-				obj202(1) = ""
-				obj202(2) = ""
-				obj202(3) = ""
-				obj202(4) = ""
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(672153)
+				rowCaptions(1) = ""
+				rowCaptions(2) = ""
+				rowCaptions(3) = ""
+				rowCaptions(4) = ""
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = ""
-				obj202(1) = StringTable.ReadString(294553)
-				obj202(2) = ""
-				obj202(3) = ""
-				obj202(4) = ""
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = ""
+				rowCaptions(1) = StringTable.ReadString(294553)
+				rowCaptions(2) = ""
+				rowCaptions(3) = ""
+				rowCaptions(4) = ""
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(671816)
-				obj202(1) = StringTable.ReadString(671654)
-				obj202(2) = StringTable.ReadString(671681)
-				obj202(3) = StringTable.ReadString(671708)
-				obj202(4) = StringTable.ReadString(671735)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(671816)
+				rowCaptions(1) = StringTable.ReadString(671654)
+				rowCaptions(2) = StringTable.ReadString(671681)
+				rowCaptions(3) = StringTable.ReadString(671708)
+				rowCaptions(4) = StringTable.ReadString(671735)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(671841)
-				obj202(1) = StringTable.ReadString(671854)
-				obj202(2) = StringTable.ReadString(671686)
-				obj202(3) = StringTable.ReadString(672076)
-				obj202(4) = StringTable.ReadString(672182)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(671841)
+				rowCaptions(1) = StringTable.ReadString(671854)
+				rowCaptions(2) = StringTable.ReadString(671686)
+				rowCaptions(3) = StringTable.ReadString(672076)
+				rowCaptions(4) = StringTable.ReadString(672182)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(671920)
-				obj202(1) = StringTable.ReadString(671933)
-				obj202(2) = StringTable.ReadString(671944)
-				obj202(3) = StringTable.ReadString(671955)
-				obj202(4) = StringTable.ReadString(672193)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(671920)
+				rowCaptions(1) = StringTable.ReadString(671933)
+				rowCaptions(2) = StringTable.ReadString(671944)
+				rowCaptions(3) = StringTable.ReadString(671955)
+				rowCaptions(4) = StringTable.ReadString(672193)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(671999)
-				obj202(1) = StringTable.ReadString(672087)
-				obj202(2) = StringTable.ReadString(672012)
-				obj202(3) = StringTable.ReadString(672023)
-				obj202(4) = StringTable.ReadString(672034)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(671999)
+				rowCaptions(1) = StringTable.ReadString(672087)
+				rowCaptions(2) = StringTable.ReadString(672012)
+				rowCaptions(3) = StringTable.ReadString(672023)
+				rowCaptions(4) = StringTable.ReadString(672034)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(672204)
-				obj202(1) = StringTable.ReadString(672217)
-				obj202(2) = StringTable.ReadString(672228)
-				obj202(3) = StringTable.ReadString(672239)
-				obj202(4) = StringTable.ReadString(672250)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(672204)
+				rowCaptions(1) = StringTable.ReadString(672217)
+				rowCaptions(2) = StringTable.ReadString(672228)
+				rowCaptions(3) = StringTable.ReadString(672239)
+				rowCaptions(4) = StringTable.ReadString(672250)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				nx(0) = 202
-				nx(1) = 92
-				nx(2) = 75
-				nx(3) = 75
-				nx(4) = 75
+				captionWidths(0) = 202
+				captionWidths(1) = 92
+				captionWidths(2) = 75
+				captionWidths(3) = 75
+				captionWidths(4) = 75
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(672153)
-				obj202(1) = ""
-				obj202(2) = ""
-				obj202(3) = ""
-				obj202(4) = ""
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(672153)
+				rowCaptions(1) = ""
+				rowCaptions(2) = ""
+				rowCaptions(3) = ""
+				rowCaptions(4) = ""
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = ""
-				obj202(1) = StringTable.ReadString(672045)
-				obj202(2) = ""
-				obj202(3) = ""
-				obj202(4) = ""
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = ""
+				rowCaptions(1) = StringTable.ReadString(672045)
+				rowCaptions(2) = ""
+				rowCaptions(3) = ""
+				rowCaptions(4) = ""
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(294553)
-				obj202(1) = StringTable.ReadString(671841)
-				obj202(2) = StringTable.ReadString(671920)
-				obj202(3) = StringTable.ReadString(671999)
-				obj202(4) = StringTable.ReadString(672204)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(294553)
+				rowCaptions(1) = StringTable.ReadString(671841)
+				rowCaptions(2) = StringTable.ReadString(671920)
+				rowCaptions(3) = StringTable.ReadString(671999)
+				rowCaptions(4) = StringTable.ReadString(672204)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(671654)
-				obj202(1) = StringTable.ReadString(671854)
-				obj202(2) = StringTable.ReadString(671686)
-				obj202(3) = StringTable.ReadString(672076)
-				obj202(4) = StringTable.ReadString(672261)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(671654)
+				rowCaptions(1) = StringTable.ReadString(671854)
+				rowCaptions(2) = StringTable.ReadString(671686)
+				rowCaptions(3) = StringTable.ReadString(672076)
+				rowCaptions(4) = StringTable.ReadString(672261)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(671681)
-				obj202(1) = StringTable.ReadString(672272)
-				obj202(2) = StringTable.ReadString(671944)
-				obj202(3) = StringTable.ReadString(671955)
-				obj202(4) = StringTable.ReadString(672283)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(671681)
+				rowCaptions(1) = StringTable.ReadString(672272)
+				rowCaptions(2) = StringTable.ReadString(671944)
+				rowCaptions(3) = StringTable.ReadString(671955)
+				rowCaptions(4) = StringTable.ReadString(672283)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(671708)
-				obj202(1) = StringTable.ReadString(672294)
-				obj202(2) = StringTable.ReadString(672305)
-				obj202(3) = StringTable.ReadString(672316)
-				obj202(4) = StringTable.ReadString(672327)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(671708)
+				rowCaptions(1) = StringTable.ReadString(672294)
+				rowCaptions(2) = StringTable.ReadString(672305)
+				rowCaptions(3) = StringTable.ReadString(672316)
+				rowCaptions(4) = StringTable.ReadString(672327)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(671735)
-				obj202(1) = StringTable.ReadString(672338)
-				obj202(2) = StringTable.ReadString(672349)
-				obj202(3) = StringTable.ReadString(672360)
-				obj202(4) = StringTable.ReadString(672371)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(671735)
+				rowCaptions(1) = StringTable.ReadString(672338)
+				rowCaptions(2) = StringTable.ReadString(672349)
+				rowCaptions(3) = StringTable.ReadString(672360)
+				rowCaptions(4) = StringTable.ReadString(672371)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
 				' This block widens column 2 to 92. The x positions become 202, 294, 386, 461 and
 				' 536, so the cells after column 1 shift right by 17.
-				nx(0) = 202
-				nx(1) = 92
-				nx(2) = 92
-				nx(3) = 75
-				nx(4) = 75
+				captionWidths(0) = 202
+				captionWidths(1) = 92
+				captionWidths(2) = 92
+				captionWidths(3) = 75
+				captionWidths(4) = 75
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(672153)
-				obj202(1) = ""
-				obj202(2) = ""
-				obj202(3) = ""
-				obj202(4) = ""
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(672153)
+				rowCaptions(1) = ""
+				rowCaptions(2) = ""
+				rowCaptions(3) = ""
+				rowCaptions(4) = ""
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = ""
-				obj202(1) = ""
-				obj202(2) = StringTable.ReadString(672045)
-				obj202(3) = ""
-				obj202(4) = ""
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = ""
+				rowCaptions(1) = ""
+				rowCaptions(2) = StringTable.ReadString(672045)
+				rowCaptions(3) = ""
+				rowCaptions(4) = ""
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(671816)
-				obj202(1) = StringTable.ReadString(294553)
-				obj202(2) = StringTable.ReadString(671841)
-				obj202(3) = StringTable.ReadString(671920)
-				obj202(4) = StringTable.ReadString(671999)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(671816)
+				rowCaptions(1) = StringTable.ReadString(294553)
+				rowCaptions(2) = StringTable.ReadString(671841)
+				rowCaptions(3) = StringTable.ReadString(671920)
+				rowCaptions(4) = StringTable.ReadString(671999)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(672382)
-				obj202(1) = StringTable.ReadString(671654)
-				obj202(2) = StringTable.ReadString(672395)
-				obj202(3) = StringTable.ReadString(672406)
-				obj202(4) = StringTable.ReadString(672417)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(672382)
+				rowCaptions(1) = StringTable.ReadString(671654)
+				rowCaptions(2) = StringTable.ReadString(672395)
+				rowCaptions(3) = StringTable.ReadString(672406)
+				rowCaptions(4) = StringTable.ReadString(672417)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = ""
-				obj202(1) = StringTable.ReadString(671681)
-				obj202(2) = StringTable.ReadString(672428)
-				obj202(3) = StringTable.ReadString(672439)
-				obj202(4) = StringTable.ReadString(672450)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = ""
+				rowCaptions(1) = StringTable.ReadString(671681)
+				rowCaptions(2) = StringTable.ReadString(672428)
+				rowCaptions(3) = StringTable.ReadString(672439)
+				rowCaptions(4) = StringTable.ReadString(672450)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(672461)
-				obj202(1) = StringTable.ReadString(671654)
-				obj202(2) = StringTable.ReadString(672474)
-				obj202(3) = StringTable.ReadString(672485)
-				obj202(4) = StringTable.ReadString(672496)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(672461)
+				rowCaptions(1) = StringTable.ReadString(671654)
+				rowCaptions(2) = StringTable.ReadString(672474)
+				rowCaptions(3) = StringTable.ReadString(672485)
+				rowCaptions(4) = StringTable.ReadString(672496)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = ""
-				obj202(1) = StringTable.ReadString(671681)
-				obj202(2) = StringTable.ReadString(671933)
-				obj202(3) = StringTable.ReadString(671944)
-				obj202(4) = StringTable.ReadString(671955)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = ""
+				rowCaptions(1) = StringTable.ReadString(671681)
+				rowCaptions(2) = StringTable.ReadString(671933)
+				rowCaptions(3) = StringTable.ReadString(671944)
+				rowCaptions(4) = StringTable.ReadString(671955)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
 				' Column 2 goes back to 75 here. Without this the next block would keep the wider
 				' spacing from the block before.
-				nx(0) = 202
-				nx(1) = 92
-				nx(2) = 75
-				nx(3) = 75
-				nx(4) = 75
+				captionWidths(0) = 202
+				captionWidths(1) = 92
+				captionWidths(2) = 75
+				captionWidths(3) = 75
+				captionWidths(4) = 75
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(672507)
-				obj202(1) = ""
-				obj202(2) = ""
-				obj202(3) = ""
-				obj202(4) = ""
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(672507)
+				rowCaptions(1) = ""
+				rowCaptions(2) = ""
+				rowCaptions(3) = ""
+				rowCaptions(4) = ""
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = ""
-				obj202(1) = ""
-				obj202(2) = StringTable.ReadString(672045)
-				obj202(3) = ""
-				obj202(4) = ""
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = ""
+				rowCaptions(1) = ""
+				rowCaptions(2) = StringTable.ReadString(672045)
+				rowCaptions(3) = ""
+				rowCaptions(4) = ""
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(671816)
-				obj202(1) = ""
-				obj202(2) = StringTable.ReadString(671841)
-				obj202(3) = StringTable.ReadString(671920)
-				obj202(4) = StringTable.ReadString(671999)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(671816)
+				rowCaptions(1) = ""
+				rowCaptions(2) = StringTable.ReadString(671841)
+				rowCaptions(3) = StringTable.ReadString(671920)
+				rowCaptions(4) = StringTable.ReadString(671999)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(672382)
-				obj202(1) = StringTable.ReadString(207229)
-				obj202(2) = StringTable.ReadString(671854)
-				obj202(3) = StringTable.ReadString(671686)
-				obj202(4) = StringTable.ReadString(672076)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(672382)
+				rowCaptions(1) = StringTable.ReadString(207229)
+				rowCaptions(2) = StringTable.ReadString(671854)
+				rowCaptions(3) = StringTable.ReadString(671686)
+				rowCaptions(4) = StringTable.ReadString(672076)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = ""
-				obj202(1) = StringTable.ReadString(671639)
-				obj202(2) = StringTable.ReadString(672087)
-				obj202(3) = StringTable.ReadString(672536)
-				obj202(4) = StringTable.ReadString(672547)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = ""
+				rowCaptions(1) = StringTable.ReadString(671639)
+				rowCaptions(2) = StringTable.ReadString(672087)
+				rowCaptions(3) = StringTable.ReadString(672536)
+				rowCaptions(4) = StringTable.ReadString(672547)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(672461)
-				obj202(1) = StringTable.ReadString(207229)
-				obj202(2) = StringTable.ReadString(671933)
-				obj202(3) = StringTable.ReadString(671944)
-				obj202(4) = StringTable.ReadString(671955)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(672461)
+				rowCaptions(1) = StringTable.ReadString(207229)
+				rowCaptions(2) = StringTable.ReadString(671933)
+				rowCaptions(3) = StringTable.ReadString(671944)
+				rowCaptions(4) = StringTable.ReadString(671955)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = ""
-				obj202(1) = StringTable.ReadString(671639)
-				obj202(2) = StringTable.ReadString(672558)
-				obj202(3) = StringTable.ReadString(672569)
-				obj202(4) = StringTable.ReadString(672580)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = ""
+				rowCaptions(1) = StringTable.ReadString(671639)
+				rowCaptions(2) = StringTable.ReadString(672558)
+				rowCaptions(3) = StringTable.ReadString(672569)
+				rowCaptions(4) = StringTable.ReadString(672580)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				nx(0) = 202
-				nx(1) = 92
-				nx(2) = 75
-				nx(3) = 75
-				nx(4) = 75
+				captionWidths(0) = 202
+				captionWidths(1) = 92
+				captionWidths(2) = 75
+				captionWidths(3) = 75
+				captionWidths(4) = 75
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(672591)
-				obj202(1) = ""
-				obj202(2) = ""
-				obj202(3) = ""
-				obj202(4) = ""
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(672591)
+				rowCaptions(1) = ""
+				rowCaptions(2) = ""
+				rowCaptions(3) = ""
+				rowCaptions(4) = ""
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = ""
-				obj202(1) = StringTable.ReadString(672045)
-				obj202(2) = ""
-				obj202(3) = ""
-				obj202(4) = ""
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = ""
+				rowCaptions(1) = StringTable.ReadString(672045)
+				rowCaptions(2) = ""
+				rowCaptions(3) = ""
+				rowCaptions(4) = ""
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(671816)
-				obj202(1) = StringTable.ReadString(671841)
-				obj202(2) = StringTable.ReadString(671920)
-				obj202(3) = StringTable.ReadString(671999)
-				obj202(4) = StringTable.ReadString(672204)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(671816)
+				rowCaptions(1) = StringTable.ReadString(671841)
+				rowCaptions(2) = StringTable.ReadString(671920)
+				rowCaptions(3) = StringTable.ReadString(671999)
+				rowCaptions(4) = StringTable.ReadString(672204)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(672382)
-				obj202(1) = StringTable.ReadString(671854)
-				obj202(2) = StringTable.ReadString(671686)
-				obj202(3) = StringTable.ReadString(672076)
-				obj202(4) = StringTable.ReadString(672076)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(672382)
+				rowCaptions(1) = StringTable.ReadString(671854)
+				rowCaptions(2) = StringTable.ReadString(671686)
+				rowCaptions(3) = StringTable.ReadString(672076)
+				rowCaptions(4) = StringTable.ReadString(672076)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(672461)
-				obj202(1) = StringTable.ReadString(671933)
-				obj202(2) = StringTable.ReadString(671944)
-				obj202(3) = StringTable.ReadString(671955)
-				obj202(4) = StringTable.ReadString(672536)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(672461)
+				rowCaptions(1) = StringTable.ReadString(671933)
+				rowCaptions(2) = StringTable.ReadString(671944)
+				rowCaptions(3) = StringTable.ReadString(671955)
+				rowCaptions(4) = StringTable.ReadString(672536)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(672614)
-				obj202(1) = StringTable.ReadString(672558)
-				obj202(2) = StringTable.ReadString(672569)
-				obj202(3) = StringTable.ReadString(672580)
-				obj202(4) = StringTable.ReadString(671955)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(672614)
+				rowCaptions(1) = StringTable.ReadString(672558)
+				rowCaptions(2) = StringTable.ReadString(672569)
+				rowCaptions(3) = StringTable.ReadString(672580)
+				rowCaptions(4) = StringTable.ReadString(671955)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(672627)
-				obj202(1) = StringTable.ReadString(672640)
-				obj202(2) = StringTable.ReadString(672651)
-				obj202(3) = StringTable.ReadString(672662)
-				obj202(4) = StringTable.ReadString(672580)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(672627)
+				rowCaptions(1) = StringTable.ReadString(672640)
+				rowCaptions(2) = StringTable.ReadString(672651)
+				rowCaptions(3) = StringTable.ReadString(672662)
+				rowCaptions(4) = StringTable.ReadString(672580)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
 
 				' The last block uses widths 202, 85, 85, 92, 75. That gives x = 202, 287, 372,
 				' 464 and 539.
-				nx(0) = 202
-				nx(1) = 85
-				nx(2) = 85
-				nx(3) = 92
-				nx(4) = 75
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(672673)
-				obj202(1) = StringTable.ReadString(672694)
-				obj202(2) = StringTable.ReadString(671816)
-				obj202(3) = StringTable.ReadString(207229)
-				obj202(4) = StringTable.ReadString(672715)
-				AddCaptionRow(i, nx, obj202, d, H)
+				captionWidths(0) = 202
+				captionWidths(1) = 85
+				captionWidths(2) = 85
+				captionWidths(3) = 92
+				captionWidths(4) = 75
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(672673)
+				rowCaptions(1) = StringTable.ReadString(672694)
+				rowCaptions(2) = StringTable.ReadString(671816)
+				rowCaptions(3) = StringTable.ReadString(207229)
+				rowCaptions(4) = StringTable.ReadString(672715)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(672728)
-				obj202(1) = StringTable.ReadString(672739)
-				obj202(2) = StringTable.ReadString(671841)
-				obj202(3) = StringTable.ReadString(671686)
-				obj202(4) = StringTable.ReadString(672076)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(672728)
+				rowCaptions(1) = StringTable.ReadString(672739)
+				rowCaptions(2) = StringTable.ReadString(671841)
+				rowCaptions(3) = StringTable.ReadString(671686)
+				rowCaptions(4) = StringTable.ReadString(672076)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(672728)
-				obj202(1) = StringTable.ReadString(672739)
-				obj202(2) = StringTable.ReadString(671920)
-				obj202(3) = StringTable.ReadString(671944)
-				obj202(4) = StringTable.ReadString(671955)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(672728)
+				rowCaptions(1) = StringTable.ReadString(672739)
+				rowCaptions(2) = StringTable.ReadString(671920)
+				rowCaptions(3) = StringTable.ReadString(671944)
+				rowCaptions(4) = StringTable.ReadString(671955)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(672728)
-				obj202(1) = StringTable.ReadString(672750)
-				obj202(2) = StringTable.ReadString(671841)
-				obj202(3) = StringTable.ReadString(672474)
-				obj202(4) = StringTable.ReadString(672761)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(672728)
+				rowCaptions(1) = StringTable.ReadString(672750)
+				rowCaptions(2) = StringTable.ReadString(671841)
+				rowCaptions(3) = StringTable.ReadString(672474)
+				rowCaptions(4) = StringTable.ReadString(672761)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(672728)
-				obj202(1) = StringTable.ReadString(672750)
-				obj202(2) = StringTable.ReadString(671920)
-				obj202(3) = StringTable.ReadString(671955)
-				obj202(4) = StringTable.ReadString(672772)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(672728)
+				rowCaptions(1) = StringTable.ReadString(672750)
+				rowCaptions(2) = StringTable.ReadString(671920)
+				rowCaptions(3) = StringTable.ReadString(671955)
+				rowCaptions(4) = StringTable.ReadString(672772)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(672783)
-				obj202(1) = StringTable.ReadString(672750)
-				obj202(2) = StringTable.ReadString(671841)
-				obj202(3) = StringTable.ReadString(672794)
-				obj202(4) = StringTable.ReadString(672805)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(672783)
+				rowCaptions(1) = StringTable.ReadString(672750)
+				rowCaptions(2) = StringTable.ReadString(671841)
+				rowCaptions(3) = StringTable.ReadString(672794)
+				rowCaptions(4) = StringTable.ReadString(672805)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
-				ReDim obj202(4)
-				obj202(0) = StringTable.ReadString(672783)
-				obj202(1) = StringTable.ReadString(672750)
-				obj202(2) = StringTable.ReadString(671920)
-				obj202(3) = StringTable.ReadString(672816)
-				obj202(4) = StringTable.ReadString(672827)
-				AddCaptionRow(i, nx, obj202, d, H)
+				ReDim rowCaptions(4)
+				rowCaptions(0) = StringTable.ReadString(672783)
+				rowCaptions(1) = StringTable.ReadString(672750)
+				rowCaptions(2) = StringTable.ReadString(671920)
+				rowCaptions(3) = StringTable.ReadString(672816)
+				rowCaptions(4) = StringTable.ReadString(672827)
+				AddCaptionRow(captionSlot, captionWidths, rowCaptions, d, H)
 
 
 				d.RestorePosition()
