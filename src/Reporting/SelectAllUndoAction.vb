@@ -50,21 +50,19 @@ Friend NotInheritable Class SelectAllUndoAction
                 Me.activeCell.Row.Index,
                 Me.activeCell.Column.Index)
             Me.sheet.Models.Selection.ClearSelection()
-            Dim num2 As Integer = 0
-            For num As Integer = num2 To Me.LastIndex
-                selectionRange = Me.Ranges(num)
+            For rangeIndex As Integer = 0 To Me.LastIndex
+                selectionRange = Me.Ranges(rangeIndex)
                 ProcDataHelpers.SelectSheetRange(Me.sheet, selectionRange.Row,
                     selectionRange.Column, selectionRange.RowCount,
                     selectionRange.ColumnCount)
-            Next num
+            Next rangeIndex
             If Me.isMainSheet Then
                 AppHost.ActiveDataFactory.GetActiveForm().AddNoteSelection = True
                 ProcDataHelpers.SetStatusMessage(StringTable.ReadString(1446511), True, True)
                 ' Layout is held back while every range is filled, then resumed below.
                 AppHost.ActiveDataFactory.GetActiveForm().SheetPanel().SuspendLayout()
-                Dim num7 As Integer = 0
-                For num4 As Integer = num7 To Me.LastIndex
-                    selectionRange = Me.Ranges(num4)
+                For rangeIndex As Integer = 0 To Me.LastIndex
+                    selectionRange = Me.Ranges(rangeIndex)
                     ' These bounds are 1-based and inclusive: Row 4 with RowCount 3 gives rows 5
                     ' to 7.
                     isBorders = isBorders Or SheetFileHelpers.FillUnlockedColumns(selectionRange.Row + 1,
@@ -72,11 +70,10 @@ Friend NotInheritable Class SelectAllUndoAction
                         selectionRange.Column + 1,
                         selectionRange.Column + selectionRange.ColumnCount,
                         False)
-                Next num4
+                Next rangeIndex
                 If isBorders Then
-                    Dim num8 As Integer = 0
-                    For num3 As Integer = num8 To Me.LastIndex
-                        selectionRange = Me.Ranges(num3)
+                    For rangeIndex As Integer = 0 To Me.LastIndex
+                        selectionRange = Me.Ranges(rangeIndex)
                         ' The loop stops at the first range for which this returns True.
                         If FilterEvaluator.TryApplyRowChanges(selectionRange.Row + 1,
                             selectionRange.Row + selectionRange.RowCount,
@@ -85,32 +82,30 @@ Friend NotInheritable Class SelectAllUndoAction
                             selectionRange.ColumnCount, False, True) Then
                             Exit For
                         End If
-                    Next num3
+                    Next rangeIndex
                 End If
                 AppHost.ActiveDataFactory.GetActiveForm().AddNoteSelection = False
                 AppHost.ActiveDataFactory.GetActiveForm().SheetPanel().ResumeLayout()
             Else
                 Cursor.Current = Cursors.WaitCursor
                 Dim tmpValue As Object = Nothing
-                Dim num6 As Integer = 0
-                Dim num9 As Integer = 0
-                For num5 As Integer = num6 To Me.LastIndex
-                    selectionRange = Me.Ranges(num5)
-                    Dim num10 As Integer = 1
+                Dim columnOffset As Integer = 0
+                Dim rowOffset As Integer = 0
+                For rangeIndex As Integer = 0 To Me.LastIndex
+                    selectionRange = Me.Ranges(rangeIndex)
                     Dim rowCount As Integer = selectionRange.RowCount
                     ' The counters are 1-based offsets: cell (Row + r - 1, Column + c - 1) for r
                     ' in 1..RowCount.
-                    For num9 = num10 To rowCount
-                        Dim num11 As Integer = 1
+                    For rowOffset = 1 To rowCount
                         Dim columnCount As Integer = selectionRange.ColumnCount
-                        For num6 = num11 To columnCount
+                        For columnOffset = 1 To columnCount
                             Me.sheet.SetValue(
-                                selectionRange.Row + num9 -
+                                selectionRange.Row + rowOffset -
                                 1, selectionRange.Column +
-                                   num6 - 1, tmpValue)
-                        Next num6
-                    Next num9
-                Next num5
+                                   columnOffset - 1, tmpValue)
+                        Next columnOffset
+                    Next rowOffset
+                Next rangeIndex
             End If
             Me.isDone = True
             Return True
@@ -125,13 +120,12 @@ Friend NotInheritable Class SelectAllUndoAction
             Me.Ranges = New CellRange(Me.LastIndex) {}
             Me.activeCell =
                 Me.sheet.ActiveCell
-            Dim num2 As Integer = 0
-            For num As Integer = num2 To Me.LastIndex
+            For rangeIndex As Integer = 0 To Me.LastIndex
                 ' Each index takes its own selection, or the active cell when there is none.
-                Me.Ranges(num) =
+                Me.Ranges(rangeIndex) =
                     FormatParser.GetSelectionOrActiveCell(Me.sheet,
-                       num)
-            Next num
+                       rangeIndex)
+            Next rangeIndex
             FormatParser.RemoveLockedColumns(Me.LastIndex,
                 Me.Ranges, Me.isMainSheet)
             ' No range is left once locked columns are taken out, so the user is warned and
@@ -142,33 +136,32 @@ Friend NotInheritable Class SelectAllUndoAction
                 Return False
             End If
             ReDim Me.savedTexts(0 To Me.LastIndex)
-            Dim num3 As Integer = 0
-            For num As Integer = num3 To Me.LastIndex
+            For rangeIndex As Integer = 0 To Me.LastIndex
                 If Me.isMainSheet Then
                     FormatParser.NormalizeRange(Me.sheet,
-                        Me.Ranges(num), True)
+                        Me.Ranges(rangeIndex), True)
                 Else
                     FormatParser.NormalizeRange(Me.sheet,
-                        Me.Ranges(num), False)
+                        Me.Ranges(rangeIndex), False)
                 End If
-                If Me.Ranges(num) IsNot Nothing Then
-                    If Me.Ranges(num) _
+                If Me.Ranges(rangeIndex) IsNot Nothing Then
+                    If Me.Ranges(rangeIndex) _
                         .IsValidRange(Me.sheet, False) Then
                         ' The index is appended to the name so each range gets its own saved
                         ' export.
-                        Me.savedTexts(num) =
+                        Me.savedTexts(rangeIndex) =
                             SheetFileHelpers.ExportRangeToTempFile(
                                 Me.sheet,
-                                Me.Ranges(num),
-                                 StringTable.ReadString(1446954) & num)
+                                Me.Ranges(rangeIndex),
+                                 StringTable.ReadString(1446954) & rangeIndex)
                         ' An empty export aborts the whole action before any cell is cleared.
-                        If Me.savedTexts(num) =
+                        If Me.savedTexts(rangeIndex) =
                            "" Then
                             Return False
                         End If
                     End If
                 End If
-            Next num
+            Next rangeIndex
             Return True
         End If
         ' On a redo the state captured the first time is kept as it is.
@@ -182,34 +175,31 @@ Friend NotInheritable Class SelectAllUndoAction
             Me.activeCell.Row.Index,
             Me.activeCell.Column.Index)
         Me.sheet.Models.Selection.ClearSelection()
-        Dim num2 As Integer = 0
-        For num As Integer = num2 To Me.LastIndex
-            selectionRange = Me.Ranges(num)
+        For rangeIndex As Integer = 0 To Me.LastIndex
+            selectionRange = Me.Ranges(rangeIndex)
             ProcDataHelpers.SelectSheetRange(Me.sheet, selectionRange.Row,
                 selectionRange.Column, selectionRange.RowCount,
                 selectionRange.ColumnCount)
-        Next num
-        Dim num5 As Integer = 0
-        For num3 As Integer = num5 To Me.LastIndex
-            selectionRange = Me.Ranges(num3)
+        Next rangeIndex
+        For rangeIndex As Integer = 0 To Me.LastIndex
+            selectionRange = Me.Ranges(rangeIndex)
             If selectionRange.IsValidRange(Me.sheet, False) Then
                 ' Ranges that were not valid when saved keep Nothing here, and in Visual Basic
                 ' Nothing equals "", so they are skipped.
-                If Me.savedTexts(num3) <> "" Then
+                If Me.savedTexts(rangeIndex) <> "" Then
                     SheetFileHelpers.PasteTextToRange(Me.sheet,
-                        Me.Ranges(num3),
-                       Me.savedTexts(num3), False)
+                        Me.Ranges(rangeIndex),
+                       Me.savedTexts(rangeIndex), False)
                 End If
             Else
                 ' An invalid range stops the restore, and later ranges are not pasted back.
                 AppHost.ActiveDataFactory.GetActiveForm().AddNoteSelection = False
                 Return False
             End If
-        Next num3
+        Next rangeIndex
         If Me.isMainSheet Then
-            Dim num6 As Integer = 0
-            For num3 As Integer = num6 To Me.LastIndex
-                selectionRange = Me.Ranges(num3)
+            For rangeIndex As Integer = 0 To Me.LastIndex
+                selectionRange = Me.Ranges(rangeIndex)
                 If FilterEvaluator.TryApplyRowChanges(selectionRange.Row + 1,
                     selectionRange.Row + selectionRange.RowCount,
                     selectionRange.Column + 1,
@@ -217,7 +207,7 @@ Friend NotInheritable Class SelectAllUndoAction
                     False, True) Then
                     Exit For
                 End If
-            Next num3
+            Next rangeIndex
         End If
         AppHost.ActiveDataFactory.GetActiveForm().AddNoteSelection = False
         Return True
