@@ -98,15 +98,15 @@ Partial Module LegendStructures
         End Sub
 		Friend Sub ParseSymbol(ByVal s As String)
 			Dim info() As String
-            Dim num As Integer
+            Dim fieldCount As Integer
 
 			Dim at(0) As String
 			at(0) = StringTable.ReadString(2962)
 			info = at
-			num = SeriesModule.SplitByString(s, GlobalSettings.LocalizedTextFive, info)
+			fieldCount = SeriesModule.SplitByString(s, GlobalSettings.LocalizedTextFive, info)
 			' A record of nine or fewer fields lacks the base fields read below. It is replaced by
 			' defaults with shape -3 and a light grey fill.
-			If num <= 9 Then
+			If fieldCount <= 9 Then
 				SetDefaults(-3, System.Drawing.Color.LightGray)
 			Else
 				Dim i As Integer
@@ -130,17 +130,17 @@ Partial Module LegendStructures
 				' transparencies default to zero. Each later threshold (12, 13) marks the next
 				' group of appended fields. A new field must go after Alphabet and get its own
 				' threshold here.
-				If num <= 10 Then
+				If fieldCount <= 10 Then
 					BorderColorTransparency = 0
 					FillTransparency = 0
 				Else
                     i += 1 : BorderColorTransparency = CInt(NumberParser2.ParseNumericText(info(i)))
                     i += 1 : FillTransparency = CInt(NumberParser2.ParseNumericText(info(i)))
-					If num <= 12 Then
+					If fieldCount <= 12 Then
                         Shape.ShapeType = 0
 					Else
                         i += 1 : Shape.ShapeType = CInt(NumberParser2.ParseNumericText(info(i)))
-						If num <= 13 Then
+						If fieldCount <= 13 Then
                             Shape.CharacterSet = 0
                             Shape.CodePage = 0
                             Shape.Alphabet = 0
@@ -535,16 +535,16 @@ Partial Module LegendStructures
         End Sub
 		Friend Sub Parse(ByVal s As String)
 			Dim info() As String
-            Dim num As Integer
+            Dim fieldCount As Integer
 			Dim at(0) As String
 			at(0) = StringTable.ReadString(2962)
 			info = at
-			num = SeriesModule.SplitByString(s, GlobalSettings.LocalizedTextSeventyNine, info)
+			fieldCount = SeriesModule.SplitByString(s, GlobalSettings.LocalizedTextSeventyNine, info)
 			AllocateArrays()
 			' Any record of two or more fields must carry all 27 fields read below. Unlike
 			' ParseSymbol, there are no thresholds for shorter records. TextTemp is never read
 			' back.
-			If num <= 1 Then
+			If fieldCount <= 1 Then
                 ' In this fallback, Color is 0 and the location strings are empty. The Init
                 ' methods instead set Color to -16777216 and leave the locations as Nothing from
                 ' ReDim.
