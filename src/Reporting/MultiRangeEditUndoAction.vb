@@ -63,9 +63,9 @@ Friend NotInheritable Class MultiRangeEditUndoAction
                 AppHost.Forms.GetActiveForm().RefreshDisplay(AppEnums.DataProcessor.ShowActiveCell)
             End If
             If flag Then
-                Dim num3 As Integer
-                For num3 = 1 To RangeCount
-                    Dim range2 As CellRange = Me.Ranges(num3)
+                Dim rangeIndex As Integer
+                For rangeIndex = 1 To RangeCount
+                    Dim range2 As CellRange = Me.Ranges(rangeIndex)
                     ' Bounds are 1-based and inclusive. For example, Row 4, RowCount 3, Column 2,
                     ' ColumnCount 2 gives rows 5–7 and columns 3–4. The loop stops at the first
                     ' range that returns True.
