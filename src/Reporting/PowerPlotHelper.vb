@@ -319,7 +319,7 @@ Namespace Reporting
             Dim done As Integer
             Dim varpo As Double, varp As Double
             Dim F1NORM As Double, f2norm As Double
-            Dim TEST As Integer, num As Integer
+            Dim TEST As Integer, roundedN As Integer
             Dim alphaProb As Double
             Dim zb As Double
             Dim correction As Double
@@ -476,7 +476,7 @@ Namespace Reporting
                 End Select
 
                 ' CInt rounds halves to even, so an N of 10.5 enumerates counts 0 to 10.
-                num = CInt(prop.N)
+                roundedN = CInt(prop.N)
                 ' Tests 1 to NumTests are enumerated only when every test is requested or a test
                 ' other than 0 is selected. Otherwise their Beta, Power and ActAlpha are left as
                 ' they were.
@@ -487,12 +487,12 @@ Namespace Reporting
                         prop.T(TEST).Beta = 0.0
                         prop.T(TEST).ActAlpha = 0.0
                     Next TEST
-                    ' Every count z from 0 to num is classified by each test. Where a test does
+                    ' Every count z from 0 to roundedN is classified by each test. Where a test does
                     ' not reject at z, that count's binomial term under P1 is added to its Beta,
                     ' and the term under P0 is added to its ActAlpha. After the loop, Beta is the
                     ' acceptance probability under P1 and ActAlpha the acceptance probability
                     ' under P0.
-                    For z = 0 To num
+                    For z = 0 To roundedN
                         ' The fifth statistic is written to T(5).ZCalc when a fifth test exists;
                         ' otherwise it lands in a temporary.
                         If (prop.NumTests >= 5) Then
@@ -526,11 +526,11 @@ Namespace Reporting
                             If (done = 1) Then
                                 If (lbeta = 0) Then
                                     lbeta = 1
-                                    betacorrected = BinomialFunctions.CachedBinomialCdf(0, z, num, prop.P1)
+                                    betacorrected = BinomialFunctions.CachedBinomialCdf(0, z, roundedN, prop.P1)
                                 End If
                                 If (sbeta = 0) Then
                                     sbeta = 1
-                                    power1powercorrected = BinomialFunctions.CachedBinomialCdf(0, z, num, prop.P0)
+                                    power1powercorrected = BinomialFunctions.CachedBinomialCdf(0, z, roundedN, prop.P0)
                                 End If
                                 prop.T(TEST).Beta = prop.T(TEST).Beta + betacorrected
                                 prop.T(TEST).ActAlpha = prop.T(TEST).ActAlpha + power1powercorrected
@@ -820,7 +820,7 @@ Namespace Reporting
             If (PlotTypePass.iLegendParm = PlotTypePass.iYAxisParm) Then PlotTypePass.iLegendParm = 0
             If (PlotTypePass.iLegendParm = PlotTypePass.iXAxisParm) Then PlotTypePass.iLegendParm = 0
 
-            Dim num As Integer
+            Dim maxPoints As Integer
             Dim JX As Integer
             Dim sp As LegendStructures.SpInParmsType
             Dim i As Integer
@@ -904,13 +904,13 @@ Namespace Reporting
                     sp.NumGroups = SpecialFunctions.Add(PlotTypePass.Num(PlotTypePass.iLegendParm), 1)
                     Dim num_z As Integer = SpecialFunctions.Add(PlotTypePass.Num(PlotTypePass.iZAxisParm), 1)
 
-                    num = sp.NumGroups * PlotTypePass.Num(PlotTypePass.iXAxisParm) * num_z
+                    maxPoints = sp.NumGroups * PlotTypePass.Num(PlotTypePass.iXAxisParm) * num_z
                     ReDim sp.GroupName(sp.NumGroups)
                     sp.NumRows = 0
                     Dim LocP As LegendStructures.PlotArrayType()
                     ' LocP is sized from the product of group, X and Z counts and then trimmed to
                     ' NumRows, so the rows selected for one plot must not exceed that product.
-                    ReDim LocP(num)
+                    ReDim LocP(maxPoints)
                     Dim LocIex As Integer
                     For LocIex = 1 To nsub
                         JX = iloopx(LocIex)
