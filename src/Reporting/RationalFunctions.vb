@@ -247,23 +247,23 @@ Namespace Reporting
         Public Function ComputeCombinedProbability(ByRef tailFlag As Int32, ByRef sg As Double, ByRef a As Double, ByRef x As Double) As Double
             'tailFlag = 0 uses the first coefficient set directly,
             'otherwise one minus the second coefficient set is used
-            Dim flag As Integer
+            Dim coefficientSet As Integer
             ' A nonzero tailFlag selects the second coefficient set and passes one minus its value
             ' on.
             If (tailFlag = 0) Then
-                flag = 0
-                Dim value As Double = EvaluateRational(flag, x, a, sg)
+                coefficientSet = 0
+                Dim value As Double = EvaluateRational(coefficientSet, x, a, sg)
                 ComputeCombinedProbability = DistributionFunctions.TruncatedMean(value, x)
             Else
-                flag = 1
-                Dim value As Double = EvaluateRational(flag, x, a, sg)
+                coefficientSet = 1
+                Dim value As Double = EvaluateRational(coefficientSet, x, a, sg)
                 Dim complement As Double = 1 - value
                 ComputeCombinedProbability = DistributionFunctions.TruncatedMean(complement, x)
             End If
         End Function
         'Rational approximation in X, A and SG;
-        'flag selects one of two coefficient sets, A <= 0.15 selects the linear form
-        Public Function EvaluateRational(ByRef flag As Int32, ByRef x As Double, ByRef a As Double, ByRef sg As Double) As Double
+        'coefficientSet selects one of two coefficient sets, A <= 0.15 selects the linear form
+        Public Function EvaluateRational(ByRef coefficientSet As Int32, ByRef x As Double, ByRef a As Double, ByRef sg As Double) As Double
             Dim coef() As Double
             Dim xTerm As Double
             Dim aTerm As Double
@@ -275,7 +275,7 @@ Namespace Reporting
             Dim sgTerm As Double
             Dim aSg As Double
             Dim xSg As Double
-            If (flag = 0) Then
+            If (coefficientSet = 0) Then
                 ' For a <= 0.15 the terms are X, A and SG*1000 as given. Above 0.15 they are
                 ' Sqrt|X|, Log A and Sqrt|SG*1000|, and the ratio is squared, so that form never
                 ' goes negative.
