@@ -3,16 +3,16 @@ Partial Module RegressionReport3
 
     Public Sub FillBootReport(ByRef title As String, ByRef valueFormat As String, ByRef levelFormat As String, ByRef statFormat As String, ByRef boot_output As AnalysisModels.BootDetailType, ByRef n_sig As Integer, ByRef sig_levels As Double(), ByRef precision As Integer, ByRef replc_outcome As Reporting2.HeType)
         Dim i As Integer
-        Dim num As Integer
+        Dim rowCount As Integer
         ' One row per statistic (five) or per confidence level, whichever is more, so rows past
         ' the fifth carry only limits.
         If n_sig > 5 Then
-            num = n_sig
+            rowCount = n_sig
         Else
-            num = 5
+            rowCount = 5
         End If
-        AutoReportModule.WriteCell(title, 0, replc_outcome, num + 1, True, True, "", StringTable.ReadString(50523), 0)
-        For i = 1 To num
+        AutoReportModule.WriteCell(title, 0, replc_outcome, rowCount + 1, True, True, "", StringTable.ReadString(50523), 0)
+        For i = 1 To rowCount
             ' Declared inside the loop so each row starts empty; columns not set below are passed
             ' as Nothing.
             Dim items(6) As Object
