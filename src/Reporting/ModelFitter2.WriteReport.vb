@@ -25,11 +25,11 @@ Partial Friend NotInheritable Class ModelFitter2
         ' StdErrors and ResultBuffer are read at 1 to NumObs, so each needs at least NumObs + 1
         ' elements.
         For SpareIndex = 1 To (Fit.FPT.NumObs)
-            ' PairCount is a field used as a once-only flag, so the title and headers are written
+            ' HeadersWritten is a once-only flag, so the title and headers are written
             ' only on the first pass. If it is already nonzero on entry, no headers are written at
             ' all, and nothing here resets it.
-            If PairCount = 0 Then
-                PairCount = 1
+            If HeadersWritten = 0 Then
+                HeadersWritten = 1
                 Call AutoReportModule.SetReportTitleOnly((CObj((Captions(15)))), (0), HeStatus)
 
                 ' Percentage label from Alpha, e.g. Alpha 0.05 gives 95 before the suffix text is

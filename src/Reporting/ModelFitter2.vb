@@ -158,7 +158,7 @@ Partial Friend NotInheritable Class ModelFitter2
   Private ResidualA As Double
   Private ParamDirections As Double()
   Private RatioStep As Double
-  Private PairCount As Integer
+  Private HeadersWritten As Integer
   Private TotalSS As Double
   Private PanelSettings As Reporting2.AxisInfo
   Private HalfWidth As Double
