@@ -92,15 +92,15 @@ ByRef panelForm As ZENDEZO.PanelFrm)
         ReDim SpareObjects1(GlobalSettings.FirstRowIndex)
         ' Upper bound for the label and parameter arrays. ParamLabels uses slot 1 plus slots 2 to
         ' NumWaves*2+Trend+1, so +4 leaves room for the trend. For example, 2 periods give 8.
-        SpareInt16 = Fit.T.NumWaves * 2 + 4
-        ReDim YLabels(SpareInt16)
-        ReDim ParamLabels(SpareInt16)
-        ReDim LowerBounds(SpareInt16)
-        ReDim Fit.FPT.Beta(SpareInt16)
-        ReDim StartBeta(SpareInt16)
-        ReDim Fit.FPT.FixedBound(SpareInt16)
-        ReDim UpperValues(SpareInt16)
-        ReDim LowerBounds(SpareInt16)
+        ParamBound = Fit.T.NumWaves * 2 + 4
+        ReDim YLabels(ParamBound)
+        ReDim ParamLabels(ParamBound)
+        ReDim LowerBounds(ParamBound)
+        ReDim Fit.FPT.Beta(ParamBound)
+        ReDim StartBeta(ParamBound)
+        ReDim Fit.FPT.FixedBound(ParamBound)
+        ReDim UpperValues(ParamBound)
+        ReDim LowerBounds(ParamBound)
 
         TermNames(1) = StringTable.ReadString(951178)
         TermNames(2) = StringTable.ReadString(951193)
@@ -134,13 +134,13 @@ ByRef panelForm As ZENDEZO.PanelFrm)
             OutputMode = 2
         End If
 
-        SpareInt43 = SpecParser.ParseSingleIndex(1, PanelObjects(1).V(0))
-        Fit.FPT.LabY = ProcDataHelpers.FormatValueLabel(SpareInt39, 0.0, 0, SpareInt43)
+        YVarNumber = SpecParser.ParseSingleIndex(1, PanelObjects(1).V(0))
+        Fit.FPT.LabY = ProcDataHelpers.FormatValueLabel(SpareInt39, 0.0, 0, YVarNumber)
         ' The panel index is zero based and TermNames is one based, hence the +1.
         Fit.FPT.YTransNo = CInt(PanelObjects(2).V(0) + 1)
         Fit.FPT.LabTranY = ListSamples.ReplaceWithMode(0, TermNames(Fit.FPT.YTransNo), StringTable.ReadString(4258), Fit.FPT.LabY)
-        SpareInt41 = SpecParser.ParseSingleIndex(1, PanelObjects(3).V(0))
-        Fit.FPT.LabX = ProcDataHelpers.FormatValueLabel(SpareInt39, 0.0, 0, SpareInt41)
+        XVarNumber = SpecParser.ParseSingleIndex(1, PanelObjects(3).V(0))
+        Fit.FPT.LabX = ProcDataHelpers.FormatValueLabel(SpareInt39, 0.0, 0, XVarNumber)
         ' X is used untransformed. Its transformed label is a plain copy, and 6 is the value for
         ' which the plots below pass the raw x variable number.
         Fit.FPT.XTransNo = 6
@@ -183,13 +183,13 @@ ByRef panelForm As ZENDEZO.PanelFrm)
         MaxIterations = CInt(SpecialFunctions.ToDouble2(PanelObjects(50).V(0)))
         PrintMode = 1
 
-        SpareInt37 = CInt(PanelObjects(56).V(0))
-        SpareInt34 = CInt(PanelObjects(55).V(0))
-        SpareInt33 = CInt(PanelObjects(44).V(0))
-        SpareInt36 = CInt(PanelObjects(61).V(0))
-        SpareInt35 = CInt(PanelObjects(53).V(0))
-        SpareInt25 = CInt(PanelObjects(57).V(0))
-        SpareInt32 = CInt(PanelObjects(58).V(0))
+        ShowSummary = CInt(PanelObjects(56).V(0))
+        ShowParameterTable = CInt(PanelObjects(55).V(0))
+        ShowXValuesTable = CInt(PanelObjects(44).V(0))
+        ShowSummaryStatistics = CInt(PanelObjects(61).V(0))
+        ShowWaveComponents = CInt(PanelObjects(53).V(0))
+        ShowSectionReport = CInt(PanelObjects(57).V(0))
+        ShowObservedTable = CInt(PanelObjects(58).V(0))
         ChartHelpers.PollForCancel()
         ' Turns the confidence percent into alpha. For example, 95 gives 0.05.
         Fit.FPT.Alpha = (100.0 - SpecialFunctions.ToDouble2(PanelObjects(4).V(0))) / 100.0
@@ -227,30 +227,30 @@ ByRef panelForm As ZENDEZO.PanelFrm)
         Fit.FPT.NumParms = 0
 
         ' ReDim without Preserve clears these arrays, so the fit starts from zeroed values.
-        ReDim Fit.FPT.Beta(SpareInt16)
-        ReDim StartBeta(SpareInt16)
-        ReDim Fit.FPT.FixedBound(SpareInt16)
+        ReDim Fit.FPT.Beta(ParamBound)
+        ReDim StartBeta(ParamBound)
+        ReDim Fit.FPT.FixedBound(ParamBound)
 
-        SpareInt20 = 2
-        ReDim ValueItems(SpareInt20)
-        ValueItems(1).VarNo = SpareInt41
-        ValueItems(2).VarNo = SpareInt43
+        ValueItemCount = 2
+        ReDim ValueItems(ValueItemCount)
+        ValueItems(1).VarNo = XVarNumber
+        ValueItems(2).VarNo = YVarNumber
 
         'Find the total number of observations
-        SpareInt18 = ProcDataHelpers.GetNonEmptyRowCount()
-        _markerSize = ProcDataHelpers.FindLastFilledRow(SpareInt43, SpareInt18)
-        For ParamIndex = 1 To SpareInt20
-            SpareInt14 = ProcDataHelpers.FindLastFilledRow(ValueItems(ParamIndex).VarNo, SpareInt18)
-            If (SpareInt14 > _markerSize) Then _markerSize = SpareInt14
+        FilledRowCount = ProcDataHelpers.GetNonEmptyRowCount()
+        LastDataRow = ProcDataHelpers.FindLastFilledRow(YVarNumber, FilledRowCount)
+        For ParamIndex = 1 To ValueItemCount
+            ItemLastRow = ProcDataHelpers.FindLastFilledRow(ValueItems(ParamIndex).VarNo, FilledRowCount)
+            If (ItemLastRow > LastDataRow) Then LastDataRow = ItemLastRow
         Next
 
         SpareInt19 = 1
         ReDim SpareIndexArray1(SpareInt19)
         SpareInt19 = 0
-        SpareIndexArray1(1) = SpareInt41
-        SpareInt41 = SpareIndexArray1(1)
+        SpareIndexArray1(1) = XVarNumber
+        XVarNumber = SpareIndexArray1(1)
 
-        Fit.FPT.NumObs = _markerSize
+        Fit.FPT.NumObs = LastDataRow
         ' At least two rows are required. ErrorMessage is never cleared in this method, so any
         ' text it already holds also ends the run at the next check.
         If (Fit.FPT.NumObs < 2) Then
@@ -312,13 +312,13 @@ ByRef panelForm As ZENDEZO.PanelFrm)
         ChartHelpers.PollForCancel()
         ' Each table is written only when its panel flag is nonzero. The order of these calls sets
         ' the order of the report.
-        If (SpareInt37 <> 0) Then WriteSummary()
-        If (SpareInt34 <> 0) Then ReportParameterTable()
-        If (SpareInt35 <> 0) Then ReportWaveComponents()
-        If (SpareInt33 <> 0) Then WriteXValuesTable()
-        If (SpareInt36 <> 0) Then ReportSummaryStatistics()
-        If (SpareInt25 <> 0) Then BuildSectionReport()
-        If (SpareInt32 <> 0) Then WriteObservedTable()
+        If (ShowSummary <> 0) Then WriteSummary()
+        If (ShowParameterTable <> 0) Then ReportParameterTable()
+        If (ShowWaveComponents <> 0) Then ReportWaveComponents()
+        If (ShowXValuesTable <> 0) Then WriteXValuesTable()
+        If (ShowSummaryStatistics <> 0) Then ReportSummaryStatistics()
+        If (ShowSectionReport <> 0) Then BuildSectionReport()
+        If (ShowObservedTable <> 0) Then WriteObservedTable()
 
         ChartHelpers.PollForCancel()
         ProcessObservations()
@@ -357,7 +357,7 @@ ByRef panelForm As ZENDEZO.PanelFrm)
             Else
                 Fit.FPT.Labels.LabelM = StringTable.ReadString(1139966) & waveList
             End If
-            Fit.FPT.Labels.LoadVariableInfo(SpareInt41, SpareInt43, 0)
+            Fit.FPT.Labels.LoadVariableInfo(XVarNumber, YVarNumber, 0)
             Fit.IdWmf = 1
             CurveModels.ShowScatterPlotAgain(Fit, SpareVector2, SpareVector3, PanelObjects(panelIndex).V(0), OwnerPanel)
         End If
@@ -378,8 +378,8 @@ ByRef panelForm As ZENDEZO.PanelFrm)
             Fit.FPT.Labels.LabelT = Fit.FPT.Labels.LabelY & StringTable.ReadString(536181) & Fit.FPT.Labels.LabelX
             Fit.FPT.Labels.GroupLabel = StringTable.ReadString(26756)
             Fit.FPT.Labels.LabelM = StringTable.ReadString(566639) & Fit.FPT.Model
-            xVarNo = If(Fit.FPT.XTransNo = 6, SpareInt41, 0)
-            yVarNo = If(Fit.FPT.YTransNo = 6, SpareInt43, 0)
+            xVarNo = If(Fit.FPT.XTransNo = 6, XVarNumber, 0)
+            yVarNo = If(Fit.FPT.YTransNo = 6, YVarNumber, 0)
             Fit.FPT.Labels.LoadVariableInfo(xVarNo, yVarNo, 0)
             Fit.IdWmf = 1
             CurveModels.ShowScatterPlotAgain(Fit, SpareVector2, RowWeights, PanelObjects(residPanel).V(0), OwnerPanel)
@@ -410,7 +410,7 @@ ByRef panelForm As ZENDEZO.PanelFrm)
             residSettings.Labels.GroupValue = ""
             residSettings.GroupName(1) = ""
             residSettings.Labels.LabelT = residSettings.Labels.LabelY & StringTable.ReadString(536181) & residSettings.Labels.LabelX
-            residSettings.Labels.LoadVariableInfo(SpareInt41, 0, 0)
+            residSettings.Labels.LoadVariableInfo(XVarNumber, 0, 0)
             ReDim points(residSettings.NumRows)
             pointCount = 0
             For row = 1 To Fit.FPT.NumObs
@@ -461,7 +461,7 @@ ByRef panelForm As ZENDEZO.PanelFrm)
             obsSettings.Labels.GroupValue = ""
             obsSettings.GroupName(1) = ""
             obsSettings.Labels.LabelT = obsSettings.Labels.LabelY & StringTable.ReadString(536181) & obsSettings.Labels.LabelX
-            xVarNo2 = If(Fit.FPT.XTransNo = 6, SpareInt41, 0)
+            xVarNo2 = If(Fit.FPT.XTransNo = 6, XVarNumber, 0)
             obsSettings.Labels.LoadVariableInfo(xVarNo2, 0, 0)
             ReDim points2(obsSettings.NumRows)
             pointCount2 = 0
@@ -493,8 +493,8 @@ ByRef panelForm As ZENDEZO.PanelFrm)
             Fit.FPT.InSp.Offset = 60
             ' YVar is switched to the y variable only for this plot and restored afterwards. If an
             ' error is trapped, TrapError does not restore it.
-            SpareInt44 = Fit.FPT.YVar
-            Fit.FPT.YVar = SpareInt43
+            SavedYVar = Fit.FPT.YVar
+            Fit.FPT.YVar = YVarNumber
             ReDim sortIndex(Fit.FPT.NumObs)
             ArraySorter.ArgSortDoubles(Fit.FPT.NumObs, ObsWeights, sortIndex)
             probCount = 0
@@ -515,7 +515,7 @@ ByRef panelForm As ZENDEZO.PanelFrm)
                 PlotRenderer2.ShowProbPlot(PanelObjects(94), PanelObjects(95), SpareInt39, Fit.Wmf(Fit.IdWmf).NumPlots, Fit.Wmf(Fit.IdWmf).WmfName, _
                  probCount, probValues, SpareTextArray1(Fit.FPT.RootType) & StringTable.ReadString(50523) & Fit.FPT.LabY, OwnerPanel, 1, 0.0, 0)
             End If
-            Fit.FPT.YVar = SpareInt44
+            Fit.FPT.YVar = SavedYVar
         End If
 
         ChartHelpers.PollForCancel()

@@ -3,7 +3,7 @@ Partial Friend NotInheritable Class NonlinearFitter2
 
     ''' <summary>
     ''' The report table between the parameter table and the X values table, written when its
-    ''' panel flag (SpareInt35) is set.
+    ''' panel flag (ShowWaveComponents) is set.
     ''' </summary>
     Private Sub ReportWaveComponents()
         ' Stand-in: the first commit holds no part of this table and nothing beside its caller says what it holds.
@@ -11,7 +11,7 @@ Partial Friend NotInheritable Class NonlinearFitter2
     End Sub
 
     ''' <summary>
-    ''' The report section before the observed table, written when its panel flag (SpareInt25) is
+    ''' The report section before the observed table, written when its panel flag (ShowSectionReport) is
     ''' set; the same slot as ModelFitter2.BuildPageLayout and NonlinearFitter.BuildReport.
     ''' </summary>
     Private Sub BuildSectionReport()

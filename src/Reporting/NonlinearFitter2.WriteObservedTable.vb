@@ -10,14 +10,14 @@ Namespace Reporting
         Private Sub WriteObservedTable()
 
             SpareInt13 = 0
-            SpareInt38 = 0
+            HeadersWritten = 0
             For SpareInt40 = 1 To Fit.FPT.NumObs
 
-                ' SpareInt38 acts as a first-row flag, so the title and column headings appear
+                ' HeadersWritten acts as a first-row flag, so the title and column headings appear
                 ' once above the rows.
-                If SpareInt38 = 0 Then
+                If HeadersWritten = 0 Then
 
-                    SpareInt38 = 1
+                    HeadersWritten = 1
 
                     AutoReportModule.SetReportTitleOnly(StringTable.ReadString(838018), 0, ReportSession)
                     ' The level is 100*(1-Alpha); for example, Alpha 0.05 gives 95, followed by
@@ -61,12 +61,12 @@ Namespace Reporting
         Private Sub WriteXValuesTable()
 
             SpareInt13 = 0
-            SpareInt38 = 0
+            HeadersWritten = 0
             For SpareInt40 = 1 To Fit.NXVals
 
-                If SpareInt38 = 0 Then
+                If HeadersWritten = 0 Then
 
-                    SpareInt38 = 1
+                    HeadersWritten = 1
 
                     AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1139997), 0, ReportSession)
                     SpareText6 = ListSamples.FormatNumberValue(100 * (1 - Fit.FPT.Alpha), AlphaFormat) & StringTable.ReadString(29421)

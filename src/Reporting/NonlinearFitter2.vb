@@ -21,7 +21,7 @@ Namespace Reporting
         Private SpareText4 As String
         Private TermSuffix As String
         Private OutputMode As Integer
-        Private _markerSize As Integer
+        Private LastDataRow As Integer
         Private OutputHeader As String
         Private ParamStep As Double
         Private DegreesOfFreedom As Double
@@ -89,18 +89,18 @@ Namespace Reporting
         Private LambdaFactorDown As Double
         Private InitialLambda As Double
         Private SpareInt13 As Integer
-        Private SpareInt14 As Integer
+        Private ItemLastRow As Integer
         Private LogScaleB As Double
         Private LogScaleA As Double
         Private LowerBounds() As Double
         Private SpareInt15 As Integer
-        Private SpareInt16 As Integer
+        Private ParamBound As Integer
         Private MaxIterations As Integer
         Private ResultText As String
         Private ReportValue As Double
         Private SpareInt17 As Integer
         Private ModelSumSquares As Double
-        Private SpareInt18 As Integer
+        Private FilledRowCount As Integer
         Private PrintStyle As MatrixPrintHelpers.MatPrintType
         Private ValidObsCount As Integer
         Private DiagonalFloor As Double
@@ -113,7 +113,7 @@ Namespace Reporting
         ''' </summary>
         Private ParamTotal As Integer = 0
         Private SpareInt19 As Integer
-        Private SpareInt20 As Integer
+        Private ValueItemCount As Integer
         Private ParamCount As Integer
         Private DimensionCount As Integer
         Private PanelObjects() As Reporting2.PanelObjType
@@ -148,7 +148,7 @@ Namespace Reporting
         ''' Two entries, indexes 0 and 1.
         ''' </summary>
         Private SectionItems(1) As Reporting2.SectionListType
-        Private SpareInt25 As Integer
+        Private ShowSectionReport As Integer
         Private SpareInt26 As Integer
         Private SpareInt27 As Integer
         Private PrintMode As Integer
@@ -156,12 +156,12 @@ Namespace Reporting
         Private SpareInt29 As Integer
         Private SpareInt30 As Integer
         Private SpareInt31 As Integer
-        Private SpareInt32 As Integer
-        Private SpareInt33 As Integer
-        Private SpareInt34 As Integer
-        Private SpareInt35 As Integer
-        Private SpareInt36 As Integer
-        Private SpareInt37 As Integer
+        Private ShowObservedTable As Integer
+        Private ShowXValuesTable As Integer
+        Private ShowParameterTable As Integer
+        Private ShowWaveComponents As Integer
+        Private ShowSummaryStatistics As Integer
+        Private ShowSummary As Integer
         Private StepSize As Double
         Private ScatterItems() As LegendStructures.ScatterPlotType
         Private SpareText5 As String
@@ -175,7 +175,7 @@ Namespace Reporting
         Private CurrentObs As Double
         Private SearchDirection() As Double
         Private ResidualDelta As Double
-        Private SpareInt38 As Integer
+        Private HeadersWritten As Integer
         Private BaseSumSquares As Double
         Private ScaleKind As Reporting2.AxisInfo
         Private ConfInterval As Double
@@ -203,7 +203,7 @@ Namespace Reporting
         Private SpareValue7 As Double
         Private RowValues() As Double
         Private SpareValue8 As Double
-        Private SpareInt41 As Integer
+        Private XVarNumber As Integer
         Private SpareInt42 As Integer
         Private CurrentRowWeight As Double
         Private SpareValue9 As Double
@@ -215,8 +215,8 @@ Namespace Reporting
         Private SpareValue13 As Double
         Private RowWeights() As Double
         Private SpareValue14 As Double
-        Private SpareInt43 As Integer
-        Private SpareInt44 As Integer
+        Private YVarNumber As Integer
+        Private SavedYVar As Integer
         Private SpareValue15 As Double
         Private CurrentTerm As String
     End Class
