@@ -5,7 +5,7 @@ Namespace Reporting
             ' -1.7E+308 marks a missing value throughout. A missing x gives a missing estimate
             ' without evaluating the model.
             If ObsXValues(ObsLoopIndex) = -1.7E+308 Then
-                SpareValue15 = -1.7E+308
+                Estimate = -1.7E+308
             Else
                 ComputeEstimate()
             End If
@@ -16,7 +16,7 @@ Namespace Reporting
                 SpareInt17 = 1
             End If
             If SpareInt17 = 1 Then
-                SpareValue15 = -1.7E+308
+                Estimate = -1.7E+308
                 LastObsValue = -1.7E+308
                 ObsValues(ObsLoopIndex) = -1.7E+308
                 ObsWeights(ObsLoopIndex) = -1.7E+308
@@ -24,7 +24,7 @@ Namespace Reporting
                 Exit Sub
             End If
             ComputeEstimate()
-            If RowWeights(ObsLoopIndex) = -1.7E+308 Or SpareValue15 = -1.7E+308 Then
+            If RowWeights(ObsLoopIndex) = -1.7E+308 Or Estimate = -1.7E+308 Then
                 LastObsValue = -1.7E+308
                 SpareValue9 = -1.7E+308
                 ObsWeights(ObsLoopIndex) = -1.7E+308
@@ -33,9 +33,9 @@ Namespace Reporting
                 ' The residual used for SSError is on the transformed scale. ObsWeights instead
                 ' holds back-transformed fitted minus back-transformed observed, or missing if
                 ' either fails.
-                LastObsValue = RowWeights(ObsLoopIndex) - SpareValue15
+                LastObsValue = RowWeights(ObsLoopIndex) - Estimate
                 ObsValues(ObsLoopIndex) = LastObsValue
-                SpareValue9 = FitRoutines.BackTransformY(Fit.FPT.YTransNo, SpareValue15)
+                SpareValue9 = FitRoutines.BackTransformY(Fit.FPT.YTransNo, Estimate)
                 ObsWeights(ObsLoopIndex) = -1.7E+308
                 If SpareValue9 <> -1.7E+308 Then
                     ObsWeights(ObsLoopIndex) = SpareValue9
@@ -53,8 +53,8 @@ Namespace Reporting
             End If
         End Sub
         Private Sub ComputeEstimate()
-            SpareValue6 = Fit.FPT.Beta(1)
-            SpareValue4 = 1.0#
+            Numerator = Fit.FPT.Beta(1)
+            Denominator = 1.0#
             Dim ExclusionFlag As Integer = 0
             Dim TermValue As Double
             For SpareInt7 = 2 To Fit.FPT.NumParms
@@ -65,9 +65,9 @@ Namespace Reporting
                     ExclusionFlag = 1
                 Else
                     If SpareInt6 <= 5 Then
-                        SpareValue6 += TermValue * Fit.FPT.Beta(SpareInt7)
+                        Numerator += TermValue * Fit.FPT.Beta(SpareInt7)
                     Else
-                        SpareValue4 += (TermValue * Fit.FPT.Beta(SpareInt7))
+                        Denominator += (TermValue * Fit.FPT.Beta(SpareInt7))
                     End If
                 End If
             Next SpareInt7
@@ -75,10 +75,10 @@ Namespace Reporting
             ' Beta(1), and higher ones go into a denominator that starts at 1. Example: numerator
             ' 3.5 and denominator 1.75 give 2. A zero denominator or any missing term makes the
             ' estimate missing.
-            If Abs(SpareValue4) > 0 And ExclusionFlag = 0 Then
-                SpareValue15 = SpareValue6 / SpareValue4
+            If Abs(Denominator) > 0 And ExclusionFlag = 0 Then
+                Estimate = Numerator / Denominator
             Else
-                SpareValue15 = -1.7E+308
+                Estimate = -1.7E+308
             End If
         End Sub
         Private Sub ProcessObservations()
@@ -93,13 +93,13 @@ Namespace Reporting
                         ' Column 1 holds the fit, 2 the lower limit, 3 the upper limit and 4 the
                         ' residual.
                         If ParamIndex = 1 Then
-                            ProcDataHelpers.StoreDouble(SpareValue15, SpareInt40, ParamIndex, 0)
+                            ProcDataHelpers.StoreDouble(Estimate, SpareInt40, ParamIndex, 0)
                         ElseIf ParamIndex = 2 Then
-                            ProcDataHelpers.StoreDouble(InitialLambda, SpareInt40, ParamIndex, 0)
+                            ProcDataHelpers.StoreDouble(LowerLimit, SpareInt40, ParamIndex, 0)
                         ElseIf ParamIndex = 3 Then
-                            ProcDataHelpers.StoreDouble(SpareValue2, SpareInt40, ParamIndex, 0)
+                            ProcDataHelpers.StoreDouble(UpperLimit, SpareInt40, ParamIndex, 0)
                         ElseIf ParamIndex = 4 Then
-                            ProcDataHelpers.StoreDouble(SpareValue16, SpareInt40, ParamIndex, 0)
+                            ProcDataHelpers.StoreDouble(Residual, SpareInt40, ParamIndex, 0)
                         End If
                     End If
                 Next ParamIndex
@@ -116,7 +116,7 @@ Namespace Reporting
             End If
         End Sub
         Private Sub ComputeObservation()
-            SpareValue12 = FitRoutines.BackTransformY(Fit.FPT.YTransNo, RowWeights(SpareInt40))
+            ObservedY = FitRoutines.BackTransformY(Fit.FPT.YTransNo, RowWeights(SpareInt40))
             If ObsXValues(SpareInt40) <> -1.7E+308 Then
                 'reset counter
                 ObsLoopIndex = 0
@@ -127,47 +127,47 @@ Namespace Reporting
                     SpareMatrix1(SpareInt22, ObsLoopIndex) = SpareValue7
                 Next
                 ComputeGradients()
-                SpareValue15 = SpareValue10
+                Estimate = BaseEstimate
                 SpareValue8 = FitRoutines.BackTransformY(Fit.FPT.XTransNo, ObsXValues(SpareInt40))
                 ' The bias correction is applied only when _rowCount is not zero, both to the fit
                 ' and to both limits.
-                If SpareValue15 <> -1.7E+308 Then
+                If Estimate <> -1.7E+308 Then
                     ' The limits are set on the transformed scale, then each is back-transformed
                     ' on its own.
-                    _lineWidth = Fit.FPT.TV * SpareValue18
-                    SpareValue2 = SpareValue15 + _lineWidth
-                    InitialLambda = SpareValue15 - _lineWidth
-                    SpareValue15 = FitRoutines.BackTransformY(Fit.FPT.YTransNo, SpareValue15)
-                    InitialLambda = FitRoutines.BackTransformY(Fit.FPT.YTransNo, InitialLambda)
-                    SpareValue2 = FitRoutines.BackTransformY(Fit.FPT.YTransNo, SpareValue2)
+                    HalfWidth = Fit.FPT.TV * PredictionStdErr
+                    UpperLimit = Estimate + HalfWidth
+                    LowerLimit = Estimate - HalfWidth
+                    Estimate = FitRoutines.BackTransformY(Fit.FPT.YTransNo, Estimate)
+                    LowerLimit = FitRoutines.BackTransformY(Fit.FPT.YTransNo, LowerLimit)
+                    UpperLimit = FitRoutines.BackTransformY(Fit.FPT.YTransNo, UpperLimit)
                     If _rowCount <> 0 Then
-                        SpareValue15 = FitRoutines.ApplyBiasTransform(Fit.FPT.YTransNo, SpareValue15, Fit.FPT.Sgm2, Fit.FPT.LogSgm2)
-                        InitialLambda = FitRoutines.ApplyBiasTransform(Fit.FPT.YTransNo, InitialLambda, Fit.FPT.Sgm2, Fit.FPT.LogSgm2)
-                        SpareValue2 = FitRoutines.ApplyBiasTransform(Fit.FPT.YTransNo, SpareValue2, Fit.FPT.Sgm2, Fit.FPT.LogSgm2)
+                        Estimate = FitRoutines.ApplyBiasTransform(Fit.FPT.YTransNo, Estimate, Fit.FPT.Sgm2, Fit.FPT.LogSgm2)
+                        LowerLimit = FitRoutines.ApplyBiasTransform(Fit.FPT.YTransNo, LowerLimit, Fit.FPT.Sgm2, Fit.FPT.LogSgm2)
+                        UpperLimit = FitRoutines.ApplyBiasTransform(Fit.FPT.YTransNo, UpperLimit, Fit.FPT.Sgm2, Fit.FPT.LogSgm2)
                     End If
                     ' A decreasing back-transform can reverse the limits, so they are put back in
                     ' lower/upper order.
-                    If SpareValue2 < InitialLambda Then
-                        SpecialFunctions.Swap(SpareValue2, InitialLambda)
+                    If UpperLimit < LowerLimit Then
+                        SpecialFunctions.Swap(UpperLimit, LowerLimit)
                     End If
-                    If SpareValue12 <> -1.7E+308 And SpareValue15 <> -1.7E+308 Then
+                    If ObservedY <> -1.7E+308 And Estimate <> -1.7E+308 Then
                         ' The residual is observed minus fitted, both on the back-transformed
                         ' scale.
-                        SpareValue16 = SpareValue12 - SpareValue15
+                        Residual = ObservedY - Estimate
                     Else
-                        SpareValue16 = -1.7E+308
+                        Residual = -1.7E+308
                     End If
                 Else
-                    SpareValue16 = -1.7E+308
-                    SpareValue2 = -1.7E+308
-                    InitialLambda = -1.7E+308
+                    Residual = -1.7E+308
+                    UpperLimit = -1.7E+308
+                    LowerLimit = -1.7E+308
                 End If
             Else
                 SpareValue8 = -1.7E+308
-                SpareValue2 = -1.7E+308
-                InitialLambda = -1.7E+308
-                SpareValue16 = -1.7E+308
-                SpareValue15 = -1.7E+308
+                UpperLimit = -1.7E+308
+                LowerLimit = -1.7E+308
+                Residual = -1.7E+308
+                Estimate = -1.7E+308
             End If
         End Sub
         Private Sub ComputeFromXValue()
@@ -177,67 +177,67 @@ Namespace Reporting
                 ObsXValues(0) = CDbl(XValue)
                 SpareValue7 = ObsXValues(ObsLoopIndex)
                 ComputeGradients()
-                SpareValue15 = SpareValue10
+                Estimate = BaseEstimate
                 ' Here x is used as given, without the back-transform or bias correction applied
                 ' in ComputeObservation.
                 SpareValue8 = CDbl(XValue)
-                If SpareValue15 <> -1.7E+308 Then
-                    _lineWidth = Fit.FPT.TV * SpareValue18
-                    SpareValue2 = SpareValue15 + _lineWidth
-                    InitialLambda = SpareValue15 - _lineWidth
-                    SpareValue15 = FitRoutines.BackTransformY(Fit.FPT.YTransNo, SpareValue15)
-                    InitialLambda = FitRoutines.BackTransformY(Fit.FPT.YTransNo, InitialLambda)
-                    SpareValue2 = FitRoutines.BackTransformY(Fit.FPT.YTransNo, SpareValue2)
-                    If SpareValue2 < InitialLambda Then
-                        SpecialFunctions.Swap(SpareValue2, InitialLambda)
+                If Estimate <> -1.7E+308 Then
+                    HalfWidth = Fit.FPT.TV * PredictionStdErr
+                    UpperLimit = Estimate + HalfWidth
+                    LowerLimit = Estimate - HalfWidth
+                    Estimate = FitRoutines.BackTransformY(Fit.FPT.YTransNo, Estimate)
+                    LowerLimit = FitRoutines.BackTransformY(Fit.FPT.YTransNo, LowerLimit)
+                    UpperLimit = FitRoutines.BackTransformY(Fit.FPT.YTransNo, UpperLimit)
+                    If UpperLimit < LowerLimit Then
+                        SpecialFunctions.Swap(UpperLimit, LowerLimit)
                     End If
                 Else
-                    SpareValue2 = -1.7E+308
-                    InitialLambda = -1.7E+308
+                    UpperLimit = -1.7E+308
+                    LowerLimit = -1.7E+308
                 End If
             Else
                 SpareValue8 = -1.7E+308
-                SpareValue2 = -1.7E+308
-                InitialLambda = -1.7E+308
-                SpareValue15 = -1.7E+308
+                UpperLimit = -1.7E+308
+                LowerLimit = -1.7E+308
+                Estimate = -1.7E+308
             End If
         End Sub
         Private Sub ComputeGradients()
             GuardedEvaluate()
-            SpareValue10 = SpareValue15
+            BaseEstimate = Estimate
             If Fit.FPT.NumParms > 0 Then
                 For SpareInt45 = 1 To Fit.FPT.NumParms
                     Fit.FPT.Gradient(SpareInt45) = 0.0#
                     ' Parameters with FixedBound = 0 keep a zero gradient and add nothing to the
                     ' variance.
                     If Fit.FPT.FixedBound(SpareInt45) <> 0 Then
-                        If SpareValue10 <> -1.7E+308 Then
-                            SpareValue1 = Fit.FPT.Beta(SpareInt45)
+                        If BaseEstimate <> -1.7E+308 Then
+                            BetaBeforeStep = Fit.FPT.Beta(SpareInt45)
                             ' Forward-difference step scaled to the parameter's size. For example,
                             ' Beta = 10 and DerivStep = 0.001 give 0.001 * 10.001 = 0.010001. Beta
                             ' is put back afterwards, so later evaluations see the fitted value.
-                            ParamStep = (Fit.FPT.DerivStep * (Abs(SpareValue1) + Fit.FPT.DerivStep))
+                            ParamStep = (Fit.FPT.DerivStep * (Abs(BetaBeforeStep) + Fit.FPT.DerivStep))
                             Fit.FPT.Beta(SpareInt45) += ParamStep
                             GuardedEvaluate()
-                            If SpareValue15 <> -1.7E+308 Then
-                                Fit.FPT.Gradient(SpareInt45) = (SpareValue15 - SpareValue10) / ParamStep
+                            If Estimate <> -1.7E+308 Then
+                                Fit.FPT.Gradient(SpareInt45) = (Estimate - BaseEstimate) / ParamStep
                             End If
-                            Fit.FPT.Beta(SpareInt45) = SpareValue1
+                            Fit.FPT.Beta(SpareInt45) = BetaBeforeStep
                         End If
                     End If
                 Next SpareInt45
                 ' Starting at 1 adds one unit of error variance to the parameter term g'Cg, so the
                 ' result is SdErr * Sqrt(1 + g'Cg).
-                SpareValue3 = 1.0#
+                VarianceFactor = 1.0#
                 For SpareInt12 = 1 To Fit.FPT.NumParms
                     For SpareInt45 = 1 To Fit.FPT.NumParms
-                        SpareValue3 += Fit.FPT.Gradient(SpareInt45) * Fit.FPT.Gradient(SpareInt12) * Fit.FPT.CorrInv(SpareInt12, SpareInt45)
+                        VarianceFactor += Fit.FPT.Gradient(SpareInt45) * Fit.FPT.Gradient(SpareInt12) * Fit.FPT.CorrInv(SpareInt12, SpareInt45)
                     Next SpareInt45
                 Next SpareInt12
-                SpareValue18 = Fit.FPT.SdErr * Sqrt(SpareValue3)
+                PredictionStdErr = Fit.FPT.SdErr * Sqrt(VarianceFactor)
             Else
                 ' With no parameters there is no gradient term, and the error is SdErr alone.
-                SpareValue18 = Fit.FPT.SdErr
+                PredictionStdErr = Fit.FPT.SdErr
             End If
         End Sub
         Private Sub ComputeSummaryStatistics()

@@ -41,10 +41,10 @@ Namespace Reporting
                 ' NumObs+1 elements.
                 vntList(2) = ListSamples.FormatNumberValue(SpareVector2(SpareInt40), SpareText2)
                 vntList(3) = ListSamples.FormatNumberValue(SpareVector3(SpareInt40), SpareText1)
-                vntList(4) = ListSamples.FormatNumberValue(SpareValue15, SpareText1)
-                vntList(5) = ListSamples.FormatNumberValue(InitialLambda, SpareText1)
-                vntList(6) = ListSamples.FormatNumberValue(SpareValue2, SpareText1)
-                vntList(7) = ListSamples.FormatNumberValue(SpareValue16, SpareText1)
+                vntList(4) = ListSamples.FormatNumberValue(Estimate, SpareText1)
+                vntList(5) = ListSamples.FormatNumberValue(LowerLimit, SpareText1)
+                vntList(6) = ListSamples.FormatNumberValue(UpperLimit, SpareText1)
+                vntList(7) = ListSamples.FormatNumberValue(Residual, SpareText1)
 
                 AutoReportModule.AppendValues(vntList(1), 0, vntList(2), OutputMode, vntList(3), OutputMode, vntList(4), OutputMode, vntList(5), OutputMode, vntList(6), OutputMode, vntList(7), OutputMode, ReportSession, "", 0)
 
@@ -83,9 +83,9 @@ Namespace Reporting
                 vntList(1) = SpareInt40.ToString
                 ' XVals is read from index 1 to NXVals.
                 vntList(2) = ListSamples.FormatNumberValue(Fit.XVals(SpareInt40), SpareText2)
-                vntList(3) = ListSamples.FormatNumberValue(SpareValue15, SpareText1)
-                vntList(4) = ListSamples.FormatNumberValue(InitialLambda, SpareText1)
-                vntList(5) = ListSamples.FormatNumberValue(SpareValue2, SpareText1)
+                vntList(3) = ListSamples.FormatNumberValue(Estimate, SpareText1)
+                vntList(4) = ListSamples.FormatNumberValue(LowerLimit, SpareText1)
+                vntList(5) = ListSamples.FormatNumberValue(UpperLimit, SpareText1)
 
                 AutoReportModule.AppendValues(vntList(1), 0, vntList(2), OutputMode, vntList(3), OutputMode, vntList(4), OutputMode, vntList(5), OutputMode, ReportSession, "", 0)
 

@@ -15,7 +15,7 @@ Namespace Reporting
         Private Fit As RegressionModule.CFitType
         Private ReportCells As Object
         Private SpareText6 As String
-        Private _lineWidth As Double
+        Private HalfWidth As Double
         Private StalledParamCount As Integer
         Private SpareMatrix2(,) As Double
         Private SpareText4 As String
@@ -57,7 +57,7 @@ Namespace Reporting
         Private ReportSession As Reporting2.HeType
         Private ParamIndex As Integer
         Private NextParamIndex As Integer
-        Private SpareValue1 As Double
+        Private BetaBeforeStep As Double
         Private SpareInt6 As Integer
         Private SpareInt7 As Integer
         Private SpareInt8 As Integer
@@ -87,7 +87,7 @@ Namespace Reporting
         Private Lambda As Double
         Private LambdaFactorUp As Double
         Private LambdaFactorDown As Double
-        Private InitialLambda As Double
+        Private LowerLimit As Double
         Private SpareInt13 As Integer
         Private ItemLastRow As Integer
         Private LogScaleB As Double
@@ -126,7 +126,7 @@ Namespace Reporting
         Private ObsValue As Double
         Private ObsWeight As Double
         Private ObsWeights() As Double
-        Private SpareValue16 As Double
+        Private Residual As Double
         Private ObsValues() As Double
         Private LastObsValue As Double
         Private ObsLoopIndex As Integer
@@ -142,7 +142,7 @@ Namespace Reporting
         Private AbsDenominator As Double
         Private AbsDifference As Double
         Private SpareInt23 As Integer
-        Private SpareValue18 As Double
+        Private PredictionStdErr As Double
         Private SpareInt24 As Integer
         ''' <summary>
         ''' Two entries, indexes 0 and 1.
@@ -179,9 +179,9 @@ Namespace Reporting
         Private BaseSumSquares As Double
         Private ScaleKind As Reporting2.AxisInfo
         Private ConfInterval As Double
-        Private SpareValue2 As Double
+        Private UpperLimit As Double
         Private UpperValues() As Double
-        Private SpareValue3 As Double
+        Private VarianceFactor As Double
         Private SpareInt39 As Integer
         Private SpareIndexArray1() As Integer
         Private ValueItems() As Values.ValueType
@@ -192,9 +192,9 @@ Namespace Reporting
         Private SpareTextArray2(4) As String
         Private StdErrors() As Double
         Private ObsX As Double
-        Private SpareValue4 As Double
+        Private Denominator As Double
         Private SpareValue5 As Double
-        Private SpareValue6 As Double
+        Private Numerator As Double
         Private SpareObjects1() As Object
         Private SpareObjects2() As Object
         Private SpareMatrix1(,) As Double
@@ -207,17 +207,17 @@ Namespace Reporting
         Private SpareInt42 As Integer
         Private CurrentRowWeight As Double
         Private SpareValue9 As Double
-        Private SpareValue10 As Double
+        Private BaseEstimate As Double
         Private SpareValue11 As Double
         Private SpareObjects3() As Object
         Private SpareVector3() As Double
-        Private SpareValue12 As Double
+        Private ObservedY As Double
         Private SpareValue13 As Double
         Private RowWeights() As Double
         Private SpareValue14 As Double
         Private YVarNumber As Integer
         Private SavedYVar As Integer
-        Private SpareValue15 As Double
+        Private Estimate As Double
         Private CurrentTerm As String
     End Class
 End Namespace
