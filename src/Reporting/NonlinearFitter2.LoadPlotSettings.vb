@@ -121,7 +121,7 @@ ByRef panelForm As ZENDEZO.PanelFrm)
         ' Errors before this line are not trapped here and go to the caller. That includes the
         ' wait cursor already set above.
         On Error GoTo TrapError
-        StringTables2.LoadStringTable(procNumber, SpareTextArray1)
+        StringTables2.LoadStringTable(procNumber, ProcStrings)
         ChartHelpers.PollForCancel()
         ListSamples.LoadDefaultSizes(SpareInt39, 0)
         ListSamples.LoadDefaultSizes(sizes.SpareInt39, 0)
@@ -265,13 +265,13 @@ ByRef panelForm As ZENDEZO.PanelFrm)
         ChartHelpers.PollForCancel()
 
         FitRoutines.PrepareFitData(Fit.FPT, ValueItems, SpareObjects1, ObsValues, SpareVector1, SpareMatrix1, _
-         ObsWeights, ObsXValues, RowWeights, SpareVector2, SpareVector3, SpareInt4)
+         ObsWeights, TransformedX, TransformedY, RawX, RawY, PrepareErrorCode)
 
         ChartHelpers.PollForCancel()
 
         ' A positive code is an index into the message array loaded by LoadProcMessages.
-        If (SpareInt4 > 0) Then
-            ErrorMessage = SpareTextArray1(SpareInt4)
+        If (PrepareErrorCode > 0) Then
+            ErrorMessage = ProcStrings(PrepareErrorCode)
             GoTo JMP1
         End If
 
@@ -283,8 +283,8 @@ ByRef panelForm As ZENDEZO.PanelFrm)
         ChartHelpers.PollForCancel()
 
         GlobalSettings.CurrentSheetFormat.ActiveFlag = -1
-        ReportSession.Ptt.Title = SpareTextArray1(1)
-        ReportSession.Ptt.Line1a = SpareTextArray1(16)
+        ReportSession.Ptt.Title = ProcStrings(1)
+        ReportSession.Ptt.Line1a = ProcStrings(16)
         ReportSession.Ptt.Line1b = Fit.FPT.LabY
 
         IterationCount = 0
@@ -359,7 +359,7 @@ ByRef panelForm As ZENDEZO.PanelFrm)
             End If
             Fit.FPT.Labels.LoadVariableInfo(XVarNumber, YVarNumber, 0)
             Fit.IdWmf = 1
-            CurveModels.ShowScatterPlotAgain(Fit, SpareVector2, SpareVector3, PanelObjects(panelIndex).V(0), OwnerPanel)
+            CurveModels.ShowScatterPlotAgain(Fit, RawX, RawY, PanelObjects(panelIndex).V(0), OwnerPanel)
         End If
 
         ChartHelpers.PollForCancel()
@@ -382,7 +382,7 @@ ByRef panelForm As ZENDEZO.PanelFrm)
             yVarNo = If(Fit.FPT.YTransNo = 6, YVarNumber, 0)
             Fit.FPT.Labels.LoadVariableInfo(xVarNo, yVarNo, 0)
             Fit.IdWmf = 1
-            CurveModels.ShowScatterPlotAgain(Fit, SpareVector2, RowWeights, PanelObjects(residPanel).V(0), OwnerPanel)
+            CurveModels.ShowScatterPlotAgain(Fit, RawX, TransformedY, PanelObjects(residPanel).V(0), OwnerPanel)
         End If
 
         ChartHelpers.PollForCancel()
@@ -416,10 +416,10 @@ ByRef panelForm As ZENDEZO.PanelFrm)
             For row = 1 To Fit.FPT.NumObs
                 ' -1.7E+308 marks a missing value. A row is plotted only when both values are
                 ' present. NumRows is reset to the kept count after the loop.
-                If SpareVector2(row) <> -1.7E+308 Then
+                If RawX(row) <> -1.7E+308 Then
                     If ObsWeights(row) <> -1.7E+308 Then
                         pointCount = pointCount + 1
-                        points(pointCount).X = SpareVector2(row)
+                        points(pointCount).X = RawX(row)
                         ' The stored value is plotted with its sign flipped.
                         points(pointCount).Y = -ObsWeights(row)
                         points(pointCount).Group = 1
@@ -468,10 +468,10 @@ ByRef panelForm As ZENDEZO.PanelFrm)
             For row2 = 1 To Fit.FPT.NumObs
                 ' The filter uses the residual of the plot above, not the y drawn here. A row
                 ' with missing fitted data is dropped even when its x and y are present.
-                If ObsXValues(row2) <> -1.7E+308 Then
+                If TransformedX(row2) <> -1.7E+308 Then
                     If ObsWeights(row2) <> -1.7E+308 Then
                         pointCount2 = pointCount2 + 1
-                        points2(pointCount2).X = ObsXValues(row2)
+                        points2(pointCount2).X = TransformedX(row2)
                         points2(pointCount2).Y = ObsValues(row2)
                         points2(pointCount2).Group = 1
                         points2(pointCount2).F = 1.0
@@ -513,7 +513,7 @@ ByRef panelForm As ZENDEZO.PanelFrm)
             If probCount > 0 Then
                 Fit.IdWmf = 3
                 PlotRenderer2.ShowProbPlot(PanelObjects(94), PanelObjects(95), SpareInt39, Fit.Wmf(Fit.IdWmf).NumPlots, Fit.Wmf(Fit.IdWmf).WmfName, _
-                 probCount, probValues, SpareTextArray1(Fit.FPT.RootType) & StringTable.ReadString(50523) & Fit.FPT.LabY, OwnerPanel, 1, 0.0, 0)
+                 probCount, probValues, ProcStrings(Fit.FPT.RootType) & StringTable.ReadString(50523) & Fit.FPT.LabY, OwnerPanel, 1, 0.0, 0)
             End If
             Fit.FPT.YVar = SavedYVar
         End If
@@ -536,7 +536,7 @@ ByRef panelForm As ZENDEZO.PanelFrm)
             If probCount2 > 0 Then
                 Fit.IdWmf = 3
                 PlotRenderer2.ShowProbPlot(PanelObjects(76), PanelObjects(77), SpareInt39, Fit.Wmf(Fit.IdWmf).NumPlots, Fit.Wmf(Fit.IdWmf).WmfName, _
-                 probCount2, probValues2, SpareTextArray1(Fit.FPT.RootType) & StringTable.ReadString(50523) & Fit.FPT.LabTranY, OwnerPanel, 1, 0.0, 0)
+                 probCount2, probValues2, ProcStrings(Fit.FPT.RootType) & StringTable.ReadString(50523) & Fit.FPT.LabTranY, OwnerPanel, 1, 0.0, 0)
             End If
         End If
 
@@ -546,19 +546,19 @@ ByRef panelForm As ZENDEZO.PanelFrm)
             ReportSession.FirstSectionTitle = 1
             ReportSession.PictureSizeFlag = 0
             AutoReportModule.SyncState(Fit.Wmf(1).NumPlots, StringTable.ReadString(950859), 17, 18, 8, Fit.Wmf(1).WmfName, _
-             SpareInt24, SpareTextArray1, RulerItems, SectionItems, ReportSession)
+             SpareInt24, ProcStrings, RulerItems, SectionItems, ReportSession)
         End If
         If Fit.Wmf(2).NumPlots > 0 Then
             ReportSession.FirstSectionTitle = 1
             ReportSession.PictureSizeFlag = 0
             AutoReportModule.SyncState(Fit.Wmf(2).NumPlots, StringTable.ReadString(950935), 17, 18, 8, Fit.Wmf(2).WmfName, _
-             SpareInt24, SpareTextArray1, RulerItems, SectionItems, ReportSession)
+             SpareInt24, ProcStrings, RulerItems, SectionItems, ReportSession)
         End If
         If Fit.Wmf(3).NumPlots > 0 Then
             ReportSession.FirstSectionTitle = 1
             ReportSession.PictureSizeFlag = 0
             AutoReportModule.SyncState(Fit.Wmf(3).NumPlots, StringTable.ReadString(951017), 17, 18, 8, Fit.Wmf(3).WmfName, _
-             SpareInt24, SpareTextArray1, RulerItems, SectionItems, ReportSession)
+             SpareInt24, ProcStrings, RulerItems, SectionItems, ReportSession)
         End If
 
         ChartHelpers.PollForCancel()

@@ -4,7 +4,7 @@ Namespace Reporting
         Private Sub GuardedEvaluate()
             ' -1.7E+308 marks a missing value throughout. A missing x gives a missing estimate
             ' without evaluating the model.
-            If ObsXValues(ObsLoopIndex) = -1.7E+308 Then
+            If TransformedX(ObsLoopIndex) = -1.7E+308 Then
                 Estimate = -1.7E+308
             Else
                 ComputeEstimate()
@@ -12,7 +12,7 @@ Namespace Reporting
         End Sub
         Private Sub UpdateResiduals()
             SpareInt17 = 0
-            If ObsXValues(ObsLoopIndex) = -1.7E+308 Then
+            If TransformedX(ObsLoopIndex) = -1.7E+308 Then
                 SpareInt17 = 1
             End If
             If SpareInt17 = 1 Then
@@ -20,11 +20,11 @@ Namespace Reporting
                 LastObsValue = -1.7E+308
                 ObsValues(ObsLoopIndex) = -1.7E+308
                 ObsWeights(ObsLoopIndex) = -1.7E+308
-                SpareVector3(ObsLoopIndex) = -1.7E+308
+                RawY(ObsLoopIndex) = -1.7E+308
                 Exit Sub
             End If
             ComputeEstimate()
-            If RowWeights(ObsLoopIndex) = -1.7E+308 Or Estimate = -1.7E+308 Then
+            If TransformedY(ObsLoopIndex) = -1.7E+308 Or Estimate = -1.7E+308 Then
                 LastObsValue = -1.7E+308
                 SpareValue9 = -1.7E+308
                 ObsWeights(ObsLoopIndex) = -1.7E+308
@@ -33,13 +33,13 @@ Namespace Reporting
                 ' The residual used for SSError is on the transformed scale. ObsWeights instead
                 ' holds back-transformed fitted minus back-transformed observed, or missing if
                 ' either fails.
-                LastObsValue = RowWeights(ObsLoopIndex) - Estimate
+                LastObsValue = TransformedY(ObsLoopIndex) - Estimate
                 ObsValues(ObsLoopIndex) = LastObsValue
                 SpareValue9 = FitRoutines.BackTransformY(Fit.FPT.YTransNo, Estimate)
                 ObsWeights(ObsLoopIndex) = -1.7E+308
                 If SpareValue9 <> -1.7E+308 Then
                     ObsWeights(ObsLoopIndex) = SpareValue9
-                    SpareValue9 = FitRoutines.BackTransformY(Fit.FPT.YTransNo, RowWeights(ObsLoopIndex))
+                    SpareValue9 = FitRoutines.BackTransformY(Fit.FPT.YTransNo, TransformedY(ObsLoopIndex))
                     If SpareValue9 <> -1.7E+308 Then
                         ObsWeights(ObsLoopIndex) = ObsWeights(ObsLoopIndex) - SpareValue9
                     Else
@@ -60,7 +60,7 @@ Namespace Reporting
             For SpareInt7 = 2 To Fit.FPT.NumParms
                 SpareInt8 = SpareInt7 - 1
                 SpareInt6 = Fit.FPT.Model1(SpareInt8)
-                TermValue = CurveModels.TransformValue(Fit.FPT.Inn(SpareInt6), ObsXValues(ObsLoopIndex), Fit.FPT.Add(SpareInt6), Fit.FPT.Mult(SpareInt6))
+                TermValue = CurveModels.TransformValue(Fit.FPT.Inn(SpareInt6), TransformedX(ObsLoopIndex), Fit.FPT.Add(SpareInt6), Fit.FPT.Mult(SpareInt6))
                 If TermValue = -1.7E+308 Then
                     ExclusionFlag = 1
                 Else
@@ -116,19 +116,19 @@ Namespace Reporting
             End If
         End Sub
         Private Sub ComputeObservation()
-            ObservedY = FitRoutines.BackTransformY(Fit.FPT.YTransNo, RowWeights(SpareInt40))
-            If ObsXValues(SpareInt40) <> -1.7E+308 Then
+            ObservedY = FitRoutines.BackTransformY(Fit.FPT.YTransNo, TransformedY(SpareInt40))
+            If TransformedX(SpareInt40) <> -1.7E+308 Then
                 'reset counter
                 ObsLoopIndex = 0
-                ObsXValues(0) = ObsXValues(SpareInt40)
-                SpareValue7 = ObsXValues(ObsLoopIndex)
+                TransformedX(0) = TransformedX(SpareInt40)
+                SpareValue7 = TransformedX(ObsLoopIndex)
                 For SpareInt22 = 2 To Fit.FPT.MaxPower
-                    SpareValue7 *= ObsXValues(ObsLoopIndex)
+                    SpareValue7 *= TransformedX(ObsLoopIndex)
                     SpareMatrix1(SpareInt22, ObsLoopIndex) = SpareValue7
                 Next
                 ComputeGradients()
                 Estimate = BaseEstimate
-                SpareValue8 = FitRoutines.BackTransformY(Fit.FPT.XTransNo, ObsXValues(SpareInt40))
+                SpareValue8 = FitRoutines.BackTransformY(Fit.FPT.XTransNo, TransformedX(SpareInt40))
                 ' The bias correction is applied only when _rowCount is not zero, both to the fit
                 ' and to both limits.
                 If Estimate <> -1.7E+308 Then
@@ -174,8 +174,8 @@ Namespace Reporting
             Dim XValue As Object = Fit.XVals(SpareInt40)
             If XValue <> -1.7E+308 Then
                 ObsLoopIndex = 0
-                ObsXValues(0) = CDbl(XValue)
-                SpareValue7 = ObsXValues(ObsLoopIndex)
+                TransformedX(0) = CDbl(XValue)
+                SpareValue7 = TransformedX(ObsLoopIndex)
                 ComputeGradients()
                 Estimate = BaseEstimate
                 ' Here x is used as given, without the back-transform or bias correction applied
@@ -257,8 +257,8 @@ Namespace Reporting
                 If LastObsValue <> -1.7E+308 Then
                     Fit.FPT.NumNmObs += 1
                     Fit.FPT.SSError = Fit.FPT.SSError + LastObsValue * LastObsValue
-                    SpareValue13 = SpareValue13 + RowWeights(ObsLoopIndex)
-                    BaseSumSquares = BaseSumSquares + RowWeights(ObsLoopIndex) * RowWeights(ObsLoopIndex)
+                    SpareValue13 = SpareValue13 + TransformedY(ObsLoopIndex)
+                    BaseSumSquares = BaseSumSquares + TransformedY(ObsLoopIndex) * TransformedY(ObsLoopIndex)
                 End If
             Next ObsLoopIndex
             ObsSkipped = 0

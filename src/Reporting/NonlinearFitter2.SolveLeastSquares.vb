@@ -74,11 +74,11 @@ Partial Friend NotInheritable Class NonlinearFitter2
         For LoopIndex = 1 To Fit.FPT.NumObs
             ' Cancellation is checked every 100 rows.
             If LoopIndex Mod 100 = 0 Then ChartHelpers.PollForCancel()
-            CurrentRowWeight = RowWeights(LoopIndex)
-            ObsX = ObsXValues(LoopIndex)
+            CurrentY = TransformedY(LoopIndex)
+            ObsX = TransformedX(LoopIndex)
             ' -1.7E+308 marks a missing value. A row is dropped when x, its last-column value or
             ' any transformed term carries it.
-            If ObsX <> -1.7E+308 And CurrentRowWeight <> -1.7E+308 Then
+            If ObsX <> -1.7E+308 And CurrentY <> -1.7E+308 Then
                 Dim invalidFlag As Integer = 0
                 For ParamIndex = 1 To ParamCount
                     OuterIndex = Fit.FPT.Model1(ParamIndex)
@@ -88,11 +88,11 @@ Partial Friend NotInheritable Class NonlinearFitter2
                     ElseIf OuterIndex <= 5 Then
                         RowValues(ParamIndex) = termValue
                     Else
-                        RowValues(ParamIndex) = CurrentRowWeight * termValue
+                        RowValues(ParamIndex) = CurrentY * termValue
                     End If
                 Next
                 If invalidFlag = 0 Then
-                    RowValues(DimensionCount) = CurrentRowWeight
+                    RowValues(DimensionCount) = CurrentY
                 Else
                     RowValues(DimensionCount) = -1.7E+308
                 End If

@@ -39,8 +39,8 @@ Namespace Reporting
                 vntList(1) = SpareInt40.ToString
                 ' Both vectors are indexed by observation number from 1, so each needs at least
                 ' NumObs+1 elements.
-                vntList(2) = ListSamples.FormatNumberValue(SpareVector2(SpareInt40), SpareText2)
-                vntList(3) = ListSamples.FormatNumberValue(SpareVector3(SpareInt40), SpareText1)
+                vntList(2) = ListSamples.FormatNumberValue(RawX(SpareInt40), SpareText2)
+                vntList(3) = ListSamples.FormatNumberValue(RawY(SpareInt40), SpareText1)
                 vntList(4) = ListSamples.FormatNumberValue(Estimate, SpareText1)
                 vntList(5) = ListSamples.FormatNumberValue(LowerLimit, SpareText1)
                 vntList(6) = ListSamples.FormatNumberValue(UpperLimit, SpareText1)

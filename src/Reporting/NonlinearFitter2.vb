@@ -45,7 +45,7 @@ Namespace Reporting
         Private FuncData() As RegressionModule.FuncDataType
         Private SpareInt3 As Integer
         Private ErrorMessage As String
-        Private SpareInt4 As Integer
+        Private PrepareErrorCode As Integer
         Private OwnerPanel As ZENDEZO.PanelFrm
         ''' <summary>
         ''' Visual Basic gives the upper bound, not the length, so this holds 19 names at indexes 0
@@ -131,7 +131,7 @@ Namespace Reporting
         Private LastObsValue As Double
         Private ObsLoopIndex As Integer
         Private SpareInt40 As Integer
-        Private SpareTextArray1() As String
+        Private ProcStrings() As String
         ''' <summary>
         ''' Eleven slots, indexes 0 to 10, are allocated with the instance. Each starts as its
         ''' type's default value until filled.
@@ -198,22 +198,22 @@ Namespace Reporting
         Private SpareObjects1() As Object
         Private SpareObjects2() As Object
         Private SpareMatrix1(,) As Double
-        Private SpareVector2() As Double
-        Private ObsXValues() As Double
+        Private RawX() As Double
+        Private TransformedX() As Double
         Private SpareValue7 As Double
         Private RowValues() As Double
         Private SpareValue8 As Double
         Private XVarNumber As Integer
         Private SpareInt42 As Integer
-        Private CurrentRowWeight As Double
+        Private CurrentY As Double
         Private SpareValue9 As Double
         Private BaseEstimate As Double
         Private SpareValue11 As Double
         Private SpareObjects3() As Object
-        Private SpareVector3() As Double
+        Private RawY() As Double
         Private ObservedY As Double
         Private SpareValue13 As Double
-        Private RowWeights() As Double
+        Private TransformedY() As Double
         Private SpareValue14 As Double
         Private YVarNumber As Integer
         Private SavedYVar As Integer
