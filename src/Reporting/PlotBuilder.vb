@@ -13,8 +13,7 @@ Module PlotBuilder
         ' 0.5, while 0.5 and 1500 both return 1.0.
         If pct < 1 Then pct = 100
         If pct > 1000 Then pct = 100
-        Dim part_d As Double = pct / 100.0
-        Return part_d
+        Return pct / 100.0
     End Function
 
     ''' <summary>

@@ -226,8 +226,7 @@ Partial Module ProcDataHelpers
     '===============================================================================================================================================
     '===============================================================================================================================================
     Public Function GetNonEmptyRowCount() As Integer
-        Dim RowCount As Integer = AppHost.Forms.GetActiveForm().Sheet.NonEmptyRowCount
-        Return RowCount
+        Return AppHost.Forms.GetActiveForm().Sheet.NonEmptyRowCount
     End Function
 
     Public Function CountMatchingRows() As Integer

@@ -34,8 +34,7 @@ Namespace Reporting
             As Object
 
             Dim evaluator As New IntegralEvaluator(kind, shape, mean, factor, offset, scale, threshold, weight)
-            Dim integral As Double = evaluator.IntegrateBetween(lowerLimit, upperLimit)
-            Return integral
+            Return evaluator.IntegrateBetween(lowerLimit, upperLimit)
         End Function
         ''' <summary>
         ''' Both limits are the sentinel, so the integral runs over the whole real line. The call
