@@ -1361,14 +1361,12 @@ Finish:
 
     Public Function ConcatFormatted(ByRef firstValue As Double, ByRef separator As String, ByRef secondValue As Double) As Object
         Dim firstText As String, middleText As String, secondText As String
-        Dim result As Object
         ' Both values use the pattern in ColumnHeaders(0), so FormatNumberValue's exact-match
         ' values apply to each side.
         firstText = FormatNumberValue(firstValue, GlobalSettings.ColumnHeaders(0))
         middleText = separator
         secondText = FormatNumberValue(secondValue, GlobalSettings.ColumnHeaders(0))
-        result = firstText & middleText & secondText
-        Return result
+        Return firstText & middleText & secondText
     End Function
 
     Public Function ClampAbsInteger(ByRef text As String, ByRef minimum As Integer, ByRef maximum As Integer) As Integer

@@ -334,7 +334,6 @@ Partial Module NumberParser2
     ''' and -2.5 gives -2.
     ''' </summary>
     Public Function RoundToInt(ByRef value As Double) As Integer
-        Dim result As Integer
         Dim rounded As Integer
 
         If value - Int(value) < 0.5 Then
@@ -343,8 +342,7 @@ Partial Module NumberParser2
             rounded = CInt(Int(value) + 1.0#)
         End If
 
-        result = rounded
-        Return result
+        Return rounded
     End Function
 
     Public Sub ResetColor(ByRef entry As Reporting2.ColorType)

@@ -191,7 +191,6 @@ Partial Module NumberParser2
     ''' step is applied, so inputs outside -1 to 2 stay out of range.
     ''' </summary>
     Public Function HueToRgbComponent(ByRef temp1 As Double, ByRef temp2 As Double, ByRef hueComponent As Double) As Integer
-        Dim result As Integer
         Dim component As Integer
         Dim value As Double
         If hueComponent < 0 Then hueComponent = hueComponent + 1
@@ -214,8 +213,7 @@ Partial Module NumberParser2
         component = CShort(value * 255)
         If component > 255 Then component = 255
         If component < 0 Then component = 0
-        result = component
-        Return result
+        Return component
     End Function
     ''' <summary>
     ''' Shows black on one indexed swatch, waits delay seconds, and restores the colour it saved

@@ -455,14 +455,12 @@ Partial Module PlotFormFactory
 
     Public Function BuildResourcePath(ByVal pname As String) As String
 
-        Dim pathname As String
         Dim folderpath As String
 
         folderpath = GlobalSettings.YAxisLabel
         ' This is plain concatenation, so folderpath must already end with a backslash. A folder
         ' of "X\" and a pname of "a" give "X\Symbols\a".
-        pathname = folderpath + "Symbols\" + pname
-        Return pathname
+        Return folderpath + "Symbols\" + pname
 
     End Function
 

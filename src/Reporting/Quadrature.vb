@@ -140,15 +140,13 @@ Namespace Reporting
                 Dim cdfUpper As Double
                 Dim cdfLower As Double
                 Dim pdf As Double
-                Dim density As Double
                 ' This is 1/sqrt(2*pi), the standard normal density constant.
                 normConst = 0.3989422804014327
                 pdf = normConst * Math.Exp(-(x ^ 2) / 2)
                 cdfUpper = DistributionFunctions.NormalCdf(x)
                 cdfLower = DistributionFunctions.NormalCdf(x - width)
                 difference = cdfUpper - cdfLower
-                density = sampleCount * pdf * difference ^ (sampleCount - 1)
-                Return density
+                Return sampleCount * pdf * difference ^ (sampleCount - 1)
             End Function
         End Class
     End Module

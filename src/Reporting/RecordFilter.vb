@@ -8,7 +8,6 @@ Module RecordFilter
 
 
     Public Function MatchesAllCriteria(ByRef criteriaCount As Integer, ByRef criteria() As RegressionMatrices.AdjustmentItem, ByRef rowValues() As Object) As Integer
-        Dim result As Integer
         ' Starts at 1, so zero criteria lets every row through.
         Dim allMatch As Integer : allMatch = 1
 
@@ -44,11 +43,9 @@ Module RecordFilter
             Next
             If matched = 0 Then allMatch = 0
         Next k
-        result = allMatch
-        Return result
+        Return allMatch
     End Function
     Public Function MatchesCriteriaInRange(ByRef criteriaCount As Integer, ByRef criteria() As RegressionMatrices.AdjustmentItem, ByRef rowValues() As Object, ByRef useMin As Integer, ByRef useMax As Integer, ByRef minValue As Double, ByRef maxValue As Double, ByRef testValue As Double) As Integer
-        Dim result As Integer
         Dim allMatch As Integer : allMatch = 1
 
         Dim k As Integer
@@ -87,8 +84,7 @@ Module RecordFilter
                 If testValue > maxValue Then allMatch = 0
             End If
         End If
-        result = allMatch
-        Return result
+        Return allMatch
     End Function
 
     Public Sub ParseCriteria(ByRef criteriaText As String, ByRef criteriaCount As Integer, ByRef stringCriteria(,) As String, ByRef numericCriteria(,) As Double, ByRef errorMessage As String)

@@ -988,15 +988,13 @@ Partial Module RegressionReport3
         End If
 
 
-        Dim z As Double
         Dim r As Double, f As Double
 
         r = (Log((1.0 + correlation) / (1.0 - correlation))) / 2.0
 
         f = Sqrt(1.0 / (count - 3.0))
 
-        z = (r + 0) / f
-        Return z
+        Return (r + 0) / f
 
     End Function
 

@@ -678,9 +678,7 @@ Module Reporting2
         ''' "-7".
         ''' </summary>
         Function IntToText(ByVal ti As Integer) As String
-            Dim S As String
-            S = CStr(ti)
-            Return S
+            Return CStr(ti)
         End Function
     End Structure
     <Serializable()> _

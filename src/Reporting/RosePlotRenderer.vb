@@ -3069,30 +3069,26 @@ End Function
 ''' The division is floating point, so 500 gives about 1.85.
 ''' </summary>
 Public Function GetScaleFactor(ByVal DataWidth As Integer, ByVal DataHeight As Integer) As Single
-Dim dResult As Single
 Dim iMin As Integer
 If DataWidth < DataHeight Then
     iMin = DataWidth
 Else
     iMin = DataHeight
 End If
-dResult = iMin / 270
-Return dResult
+Return iMin / 270
 End Function
 
 ''' <summary>
 ''' Uses the same rule against a 500-unit reference: 1000 by 1200 gives 2.
 ''' </summary>
 Public Function GetSmallScaleFactor(ByVal DataWidth As Integer, ByVal DataHeight As Integer) As Single
-Dim dResult As Single
 Dim iMin As Integer
 If DataWidth < DataHeight Then
     iMin = DataWidth
 Else
     iMin = DataHeight
 End If
-dResult = iMin / 500
-Return dResult
+Return iMin / 500
 End Function
 
 ''' <summary>

@@ -878,7 +878,6 @@ ErrorHandler:
         Dim unicode As Encoding
         Dim bytesUnicode As Byte()
         Dim chars As Char()
-        Dim myString As String
         Dim utf8 As Encoding = Encoding.UTF8
         unicode = Encoding.Unicode
         bytesUnicode = Encoding.Convert(utf8, unicode, B)
@@ -886,8 +885,7 @@ ErrorHandler:
         ReDim chars(unicode.GetCharCount(bytesUnicode, 0, bytesUnicode.Length) - 1)
         Dim charsDecoded As Integer = unicode.GetChars(bytesUnicode, 0, bytesUnicode.Length, chars, 0)
 
-        myString = New String(chars)
-        Return myString
+        Return New String(chars)
     End Function
 
     ''' <summary>
