@@ -227,9 +227,9 @@ Partial Public Structure LegendType : Implements ICloneable
         GLabColorSource = 0
         ' The loop starts at 1, so GroupOrder(0) keeps its default 0. With groupCount = 3 the
         ' result is {0, 1, 2, 3}.
-        ReDim GroupOrder(CInt(groupCount))
+        ReDim GroupOrder(groupCount)
         For ii = 1 To groupCount
-            GroupOrder(ii) = CInt(ii)
+            GroupOrder(ii) = ii
         Next ii
 
         NumGLab = CInt(groupCount)

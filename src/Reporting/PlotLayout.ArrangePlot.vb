@@ -82,7 +82,7 @@ Partial Module PlotLayout
                     ' n is the complement of the rotation and gives the vertical extent of a
                     ' tilted label. A rotation of 90 gives n = 0 and so reserves LabWidth; a
                     ' rotation of 30 gives n = 60.
-                    d.Meta.AxisLoc(2) += .Ref.LabWidth * GeometryMath.Cosine(CInt(n)) + .Ref.LabHeight / 2.0F * GeometryMath.Sine(CInt(n))
+                    d.Meta.AxisLoc(2) += .Ref.LabWidth * GeometryMath.Cosine(n) + .Ref.LabHeight / 2.0F * GeometryMath.Sine(n)
                 End If
                 d.Meta.AxisLoc(2) += .Ref.Label.MarginAbove(.Ref.Label.LayType) + .Ref.Label.MarginBelow(.Ref.Label.LayType)
             End If
@@ -149,7 +149,7 @@ Partial Module PlotLayout
                     nt += .Ref.LabHeight
                 Else
                     j = 90 - System.Math.Abs(.Ref.Label.Rotation(.Ref.Label.LayType))
-                    nt += .Ref.LabWidth * GeometryMath.Cosine(CInt(j)) + .Ref.LabHeight / 2.0F * GeometryMath.Sine(CInt(j))
+                    nt += .Ref.LabWidth * GeometryMath.Cosine(j) + .Ref.LabHeight / 2.0F * GeometryMath.Sine(j)
                 End If
                 nt += .Ref.Label.MarginAbove(.Ref.Label.LayType) + .Ref.Label.MarginBelow(.Ref.Label.LayType)
             End If
@@ -267,7 +267,7 @@ Partial Module PlotLayout
                     ' is used. A rotation of 0 reserves LabWidth, plus or minus 90 reserves
                     ' LabHeight, and other angles blend the two.
                     j = System.Math.Abs(.Ref.Label.Rotation(LabelLayType))
-                    d.Meta.AxisLoc(0) += .Ref.LabWidth * GeometryMath.Cosine(CInt(j)) + .Ref.LabHeight / 2.0F * GeometryMath.Sine(CInt(j))
+                    d.Meta.AxisLoc(0) += .Ref.LabWidth * GeometryMath.Cosine(j) + .Ref.LabHeight / 2.0F * GeometryMath.Sine(j)
                 End If
                 d.Meta.AxisLoc(0) += .Ref.Label.MarginAbove(LabelLayType) + .Ref.Label.MarginBelow(LabelLayType)
             End If
@@ -317,7 +317,7 @@ Partial Module PlotLayout
                     k += .Ref.LabWidth
                 Else
                     i = System.Math.Abs(.Ref.Label.Rotation(LabelLayType))
-                    k += .Ref.LabWidth * GeometryMath.Cosine(CInt(i)) + .Ref.LabHeight / 2.0F * GeometryMath.Sine(CInt(i))
+                    k += .Ref.LabWidth * GeometryMath.Cosine(i) + .Ref.LabHeight / 2.0F * GeometryMath.Sine(i)
                 End If
                 k += .Ref.Label.MarginAbove(LabelLayType) + .Ref.Label.MarginBelow(LabelLayType)
             End If

@@ -97,8 +97,8 @@ Partial Module PlotRenderer3
 				For i = 1 To g.Gradient.N
 					' m(i) is the index of the i-th smallest position, so stops 1..N come out in
 					' ascending position order whatever order they were stored in.
-					e.Colors(i) = Color.FromArgb(d, g.Gradient.Color(m(CInt(i))))
-					e.Positions(i) = g.Gradient.Position(m(CInt(i)))
+					e.Colors(i) = Color.FromArgb(d, g.Gradient.Color(m(i)))
+					e.Positions(i) = g.Gradient.Position(m(i))
 				Next
 				' Slots 0 and N+1 repeat the first and last sorted colours at 0 and 1, so the
 				' blend covers the whole range. With positions 0.7 and 0.2 the blend reads 0, 0.2,
