@@ -232,7 +232,7 @@ Partial Public Structure LegendType : Implements ICloneable
             GroupOrder(ii) = ii
         Next ii
 
-        NumGLab = CInt(groupCount)
+        NumGLab = groupCount
         ReDim GroupLabels(NumGLab)
         For ii = 0 To (NumGLab)
             PlotRenderer3.ConfigureLegendGroup(1, ii, GroupLabels(ii))
