@@ -19,7 +19,7 @@ Partial Module PowerBoundaryTools
                                            ByRef integrationMode As Integer, ByRef minimumSpend As Double, ByRef panel As ZENDEZO.PanelFrm)
         Dim notes As String
         Dim tol As Double
-        Dim i8 As Integer
+        Dim look As Integer
         Dim c1n() As Double, c2n() As Double
         Dim beta0 As Double
         Dim ndatai() As Integer, Ki() As Integer
@@ -165,172 +165,172 @@ Partial Module PowerBoundaryTools
 
         ' Stage 1 is solved in closed form above. With stageCount 1 this loop does not run, and
         ' only stage-1 values are produced.
-        For i8 = 2 To stageCount
+        For look = 2 To stageCount
 
-            StyleMapper.AppendLine(panel.RichTextBox_Notes, notes & StringTable.ReadString(1390138) & CStr(i8))
+            StyleMapper.AppendLine(panel.RichTextBox_Notes, notes & StringTable.ReadString(1390138) & CStr(look))
             ' The stage-1 density for the A grid is built once, on the first pass, before the
             ' stage-2 upper search reads c1n. Later stages reuse c1n as IntegrateStageDensity
             ' carries it forward at the end of each pass.
-            If i8 = 2 Then
+            If look = 2 Then
                 Call FillDensityGrid(lowerA(1), upperA(1), YSIMBARi(1), c1n, ndatai)
             End If
 
-            If (incrementalUpper(i8) < 0 Or incrementalUpper(i8) > 1) Then
-                incrementalUpper(i8) = SpecialFunctions.CountCombinations(1, incrementalUpper(i8))
-                incrementalUpper(i8) = SpecialFunctions.Add(0, incrementalUpper(i8))
+            If (incrementalUpper(look) < 0 Or incrementalUpper(look) > 1) Then
+                incrementalUpper(look) = SpecialFunctions.CountCombinations(1, incrementalUpper(look))
+                incrementalUpper(look) = SpecialFunctions.Add(0, incrementalUpper(look))
             End If
-            If (incrementalLower(i8) < 0 Or incrementalLower(i8) > 1) Then
-                incrementalLower(i8) = SpecialFunctions.CountCombinations(1, incrementalLower(i8))
-                incrementalLower(i8) = SpecialFunctions.Add(0, incrementalLower(i8))
+            If (incrementalLower(look) < 0 Or incrementalLower(look) > 1) Then
+                incrementalLower(look) = SpecialFunctions.CountCombinations(1, incrementalLower(look))
+                incrementalLower(look) = SpecialFunctions.Add(0, incrementalLower(look))
             End If
             ' From stage 2 on, any spend below minimumSpend, not just zero, counts as no bound and
             ' gets the marker 10. Stage 1 tests for exactly 0 instead.
-            If incrementalUpper(i8) < minimumSpend Then
-                upperBounds(i8) = -beta0
-                If upperBounds(i8) > maxBoundary Then
-                    upperBounds(i8) = maxBoundary
+            If incrementalUpper(look) < minimumSpend Then
+                upperBounds(look) = -beta0
+                If upperBounds(look) > maxBoundary Then
+                    upperBounds(look) = maxBoundary
                     ' A capped bound spends less than planned, so its spend is recomputed from the
                     ' capped value against the previous stage's grid, whose density c1n holds at
                     ' this point.
-                    incrementalUpper(i8) = alpha * EvaluateBoundaryIntegral(upperBounds(i8) * driftScale(i8), _
+                    incrementalUpper(look) = alpha * EvaluateBoundaryIntegral(upperBounds(look) * driftScale(look), _
                                                                             c1n, _
-                                                                            ndatai(i8 - 1), _
-                                                                            lowerA(i8 - 1), _
-                                                                            upperA(i8 - 1), tol, YSIMBARi(i8), integrationMode)
-                    cumulativeUpper(i8) = incrementalUpper(i8) + cumulativeUpper(i8 - 1)
+                                                                            ndatai(look - 1), _
+                                                                            lowerA(look - 1), _
+                                                                            upperA(look - 1), tol, YSIMBARi(look), integrationMode)
+                    cumulativeUpper(look) = incrementalUpper(look) + cumulativeUpper(look - 1)
                     ' The next increment is re-derived from the planned cumulative figure, which
                     ' moves the unspent amount forward. Example: planned cumulatives of 0.010 and
                     ' 0.030, with only 0.004 spent here, give a next increment of 0.030 - 0.004 =
                     ' 0.026. The guard stops a write past the last stage.
-                    If (stageCount > i8) Then
-                        incrementalUpper(i8 + 1) = cumulativeUpper(i8 + 1) - cumulativeUpper(i8)
+                    If (stageCount > look) Then
+                        incrementalUpper(look + 1) = cumulativeUpper(look + 1) - cumulativeUpper(look)
                     End If
                 End If
-                If upperBounds(i8) = -beta0 Then
-                    upperA(i8) = -beta0
-                    mirrorA(i8) = beta0
-                    lowerB(i8) = beta0
+                If upperBounds(look) = -beta0 Then
+                    upperA(look) = -beta0
+                    mirrorA(look) = beta0
+                    lowerB(look) = beta0
                 Else
-                    upperA(i8) = upperBounds(i8) * driftScale(i8)
-                    mirrorA(i8) = -(upperBounds(i8) - drift * driftScale(i8))
-                    lowerB(i8) = mirrorA(i8) * driftScale(i8)
+                    upperA(look) = upperBounds(look) * driftScale(look)
+                    mirrorA(look) = -(upperBounds(look) - drift * driftScale(look))
+                    lowerB(look) = mirrorA(look) * driftScale(look)
                 End If
-            ElseIf incrementalUpper(i8) = 1 Then
-                upperBounds(i8) = 0
-                upperA(i8) = upperBounds(i8) * YSIMBARi(i8)
-                mirrorA(i8) = -(upperBounds(i8) - drift * driftScale(i8))
-                lowerB(i8) = mirrorA(i8) * YSIMBARi(i8)
+            ElseIf incrementalUpper(look) = 1 Then
+                upperBounds(look) = 0
+                upperA(look) = upperBounds(look) * YSIMBARi(look)
+                mirrorA(look) = -(upperBounds(look) - drift * driftScale(look))
+                lowerB(look) = mirrorA(look) * YSIMBARi(look)
             Else
-                ' SolveBoundaryRoot leaves its result in upperA(i8). Dividing by driftScale(i8)
+                ' SolveBoundaryRoot leaves its result in upperA(look). Dividing by driftScale(look)
                 ' puts it back on the scale that maxBoundary is compared against.
-                Call SolveBoundaryRoot(c1n, ndatai, i8, tol, _
-                                       incrementalUpper(i8) / alpha, YSIMBARi(i8), lowerA, _
+                Call SolveBoundaryRoot(c1n, ndatai, look, tol, _
+                                       incrementalUpper(look) / alpha, YSIMBARi(look), lowerA, _
                                        upperA, integrationMode)
-                upperBounds(i8) = upperA(i8) / driftScale(i8)
-                If upperBounds(i8) > maxBoundary Then
-                    upperBounds(i8) = maxBoundary
-                    incrementalUpper(i8) = alpha * EvaluateBoundaryIntegral(upperBounds(i8) * driftScale(i8), _
+                upperBounds(look) = upperA(look) / driftScale(look)
+                If upperBounds(look) > maxBoundary Then
+                    upperBounds(look) = maxBoundary
+                    incrementalUpper(look) = alpha * EvaluateBoundaryIntegral(upperBounds(look) * driftScale(look), _
                                                                             c1n, _
-                                                                            ndatai(i8 - 1), _
-                                                                            lowerA(i8 - 1), _
-                                                                            upperA(i8 - 1), tol, YSIMBARi(i8), integrationMode)
-                    cumulativeUpper(i8) = incrementalUpper(i8) + cumulativeUpper(i8 - 1)
-                    If (stageCount > i8) Then
-                        incrementalUpper(i8 + 1) = cumulativeUpper(i8 + 1) - cumulativeUpper(i8)
+                                                                            ndatai(look - 1), _
+                                                                            lowerA(look - 1), _
+                                                                            upperA(look - 1), tol, YSIMBARi(look), integrationMode)
+                    cumulativeUpper(look) = incrementalUpper(look) + cumulativeUpper(look - 1)
+                    If (stageCount > look) Then
+                        incrementalUpper(look + 1) = cumulativeUpper(look + 1) - cumulativeUpper(look)
                     End If
                 End If
-                ' The grid edges are rebuilt from upperBounds(i8) whether or not it was capped, so
+                ' The grid edges are rebuilt from upperBounds(look) whether or not it was capped, so
                 ' a capped bound also narrows the grid.
-                upperA(i8) = upperBounds(i8) * driftScale(i8)
-                mirrorA(i8) = -(upperBounds(i8) - drift * driftScale(i8))
-                lowerB(i8) = mirrorA(i8) * driftScale(i8)
+                upperA(look) = upperBounds(look) * driftScale(look)
+                mirrorA(look) = -(upperBounds(look) - drift * driftScale(look))
+                lowerB(look) = mirrorA(look) * driftScale(look)
             End If
 
             ' The B-grid density is built here, after the upper search, because in this method
             ' only the lower search reads c2n.
-            If i8 = 2 Then
+            If look = 2 Then
                 Call FillDensityGrid(lowerB(1), upperB(1), YSIMBARi(1), c2n, Ki)
             End If
 
-            If incrementalLower(i8) < minimumSpend Then
-                boundB(i8) = -beta0
-                If boundB(i8) > maxBoundary Then
-                    boundB(i8) = maxBoundary
-                    incrementalLower(i8) = alpha * EvaluateBoundaryIntegral(boundB(i8) * driftScale(i8), _
+            If incrementalLower(look) < minimumSpend Then
+                boundB(look) = -beta0
+                If boundB(look) > maxBoundary Then
+                    boundB(look) = maxBoundary
+                    incrementalLower(look) = alpha * EvaluateBoundaryIntegral(boundB(look) * driftScale(look), _
                                                                             c2n, _
-                                                                            Ki(i8 - 1), _
-                                                                            lowerB(i8 - 1), _
-                                                                            upperB(i8 - 1), tol, YSIMBARi(i8), integrationMode)
+                                                                            Ki(look - 1), _
+                                                                            lowerB(look - 1), _
+                                                                            upperB(look - 1), tol, YSIMBARi(look), integrationMode)
 
-                    cumulativeLower(i8) = incrementalLower(i8) + cumulativeLower(i8 - 1)
-                    If (stageCount > i8) Then
-                        incrementalLower(i8 + 1) = cumulativeLower(i8 + 1) - cumulativeLower(i8)
+                    cumulativeLower(look) = incrementalLower(look) + cumulativeLower(look - 1)
+                    If (stageCount > look) Then
+                        incrementalLower(look + 1) = cumulativeLower(look + 1) - cumulativeLower(look)
                     End If
                 End If
-                If (boundB(i8) = -beta0) Then
-                    upperB(i8) = -beta0
-                    mirrorBounds(i8) = beta0
-                    lowerA(i8) = beta0
+                If (boundB(look) = -beta0) Then
+                    upperB(look) = -beta0
+                    mirrorBounds(look) = beta0
+                    lowerA(look) = beta0
                 Else
-                    upperB(i8) = boundB(i8) * driftScale(i8)
-                    mirrorBounds(i8) = -boundB(i8) + drift * driftScale(i8)
-                    lowerA(i8) = mirrorBounds(i8) * driftScale(i8)
+                    upperB(look) = boundB(look) * driftScale(look)
+                    mirrorBounds(look) = -boundB(look) + drift * driftScale(look)
+                    lowerA(look) = mirrorBounds(look) * driftScale(look)
 
                 End If
-            ElseIf incrementalLower(i8) = 1 Then
-                boundB(i8) = 0
-                upperB(i8) = boundB(i8) * YSIMBARi(i8)
-                mirrorBounds(i8) = -boundB(i8) + drift * driftScale(i8)
-                lowerA(i8) = mirrorBounds(i8) * YSIMBARi(i8)
+            ElseIf incrementalLower(look) = 1 Then
+                boundB(look) = 0
+                upperB(look) = boundB(look) * YSIMBARi(look)
+                mirrorBounds(look) = -boundB(look) + drift * driftScale(look)
+                lowerA(look) = mirrorBounds(look) * YSIMBARi(look)
             Else
-                Call SolveBoundaryRoot(c2n, Ki, i8, tol, _
-                                       incrementalLower(i8) / alpha, YSIMBARi(i8), lowerB, upperB, integrationMode)
-                boundB(i8) = upperB(i8) / driftScale(i8)
-                If boundB(i8) > maxBoundary Then
-                    boundB(i8) = maxBoundary
-                    incrementalLower(i8) = alpha * EvaluateBoundaryIntegral(boundB(i8) * driftScale(i8), _
+                Call SolveBoundaryRoot(c2n, Ki, look, tol, _
+                                       incrementalLower(look) / alpha, YSIMBARi(look), lowerB, upperB, integrationMode)
+                boundB(look) = upperB(look) / driftScale(look)
+                If boundB(look) > maxBoundary Then
+                    boundB(look) = maxBoundary
+                    incrementalLower(look) = alpha * EvaluateBoundaryIntegral(boundB(look) * driftScale(look), _
                                                                             c2n, _
-                                                                            Ki(i8 - 1), _
-                                                                            lowerB(i8 - 1), _
-                                                                            upperB(i8 - 1), _
-                                                                            tol, YSIMBARi(i8), integrationMode)
-                    cumulativeLower(i8) = incrementalLower(i8) + cumulativeLower(i8 - 1)
-                    If (stageCount > i8) Then
-                        incrementalLower(i8 + 1) = cumulativeLower(i8 + 1) - cumulativeLower(i8)
+                                                                            Ki(look - 1), _
+                                                                            lowerB(look - 1), _
+                                                                            upperB(look - 1), _
+                                                                            tol, YSIMBARi(look), integrationMode)
+                    cumulativeLower(look) = incrementalLower(look) + cumulativeLower(look - 1)
+                    If (stageCount > look) Then
+                        incrementalLower(look + 1) = cumulativeLower(look + 1) - cumulativeLower(look)
                     End If
                 End If
-                upperB(i8) = boundB(i8) * driftScale(i8)
-                mirrorBounds(i8) = -boundB(i8) + drift * driftScale(i8)
-                lowerA(i8) = mirrorBounds(i8) * driftScale(i8)
+                upperB(look) = boundB(look) * driftScale(look)
+                mirrorBounds(look) = -boundB(look) + drift * driftScale(look)
+                lowerA(look) = mirrorBounds(look) * driftScale(look)
             End If
 
-            ' Grid sizes for this stage are computed only after both searches, because lowerA(i8)
-            ' is written by the lower search and lowerB(i8) by the upper one. Example: edges of
+            ' Grid sizes for this stage are computed only after both searches, because lowerA(look)
+            ' is written by the lower search and lowerB(look) by the upper one. Example: edges of
             ' plus and minus 1.96 times YSIMBARi give a width of 3.92 times YSIMBARi; 3.92 / 0.05
             ' = 78.4, so ndatai is 78 + 1 = 79 points.
-            ndatai(i8) = Int((upperA(i8) - lowerA(i8)) / (tol * YSIMBARi(i8))) + 1
-            Ki(i8) = Int((upperB(i8) - lowerB(i8)) / (tol * YSIMBARi(i8))) + 1
+            ndatai(look) = Int((upperA(look) - lowerA(look)) / (tol * YSIMBARi(look))) + 1
+            Ki(look) = Int((upperB(look) - lowerB(look)) / (tol * YSIMBARi(look))) + 1
 
-            If maxn < ndatai(i8) + 1 Then
-                maxn = ndatai(i8) + 1
+            If maxn < ndatai(look) + 1 Then
+                maxn = ndatai(look) + 1
                 ReDim Preserve c1n(maxn)
             End If
 
-            If maxk < Ki(i8) + 1 Then
-                maxk = Ki(i8) + 1
+            If maxk < Ki(look) + 1 Then
+                maxk = Ki(look) + 1
                 ReDim Preserve c2n(maxk)
             End If
 
             ' The last stage's density is never read, so it is not carried forward.
-            If (i8 <> stageCount) Then
-                Call IntegrateStageDensity(lowerA, upperA, i8, YSIMBARi(i8), tol, c1n, ndatai)
+            If (look <> stageCount) Then
+                Call IntegrateStageDensity(lowerA, upperA, look, YSIMBARi(look), tol, c1n, ndatai)
             End If
 
-            If (i8 <> stageCount) Then
-                Call IntegrateStageDensity(lowerB, upperB, i8, YSIMBARi(i8), tol, c2n, Ki)
+            If (look <> stageCount) Then
+                Call IntegrateStageDensity(lowerB, upperB, look, YSIMBARi(look), tol, c2n, Ki)
             End If
 
-        Next i8
+        Next look
 
     End Sub
 
@@ -352,7 +352,7 @@ Partial Module PowerBoundaryTools
                                        ByRef minimumSpend As Double, ByRef panel As ZENDEZO.PanelFrm)
         Dim notes As String
         Dim tol As Double
-        Dim i8 As Integer
+        Dim look As Integer
         Dim c2n() As Double
         Dim beta0 As Double
         Dim Ki() As Integer
@@ -431,84 +431,84 @@ Partial Module PowerBoundaryTools
             ReDim Preserve c2n(maxk)
         End If
 
-        For i8 = 2 To stageCount
+        For look = 2 To stageCount
 
-            StyleMapper.AppendLine(panel.RichTextBox_Notes, notes & StringTable.ReadString(1390138) & CStr(i8))
+            StyleMapper.AppendLine(panel.RichTextBox_Notes, notes & StringTable.ReadString(1390138) & CStr(look))
 
             ' This stage's lower edge has to be set before SolveBoundaryRoot runs, because the
             ' solver reads lowerB.
-            If fixedBounds(i8) = -beta0 Then
-                mirrorA(i8) = beta0
-                lowerB(i8) = beta0
+            If fixedBounds(look) = -beta0 Then
+                mirrorA(look) = beta0
+                lowerB(look) = beta0
             Else
-                mirrorA(i8) = -(fixedBounds(i8) - drift * driftScale(i8))
-                lowerB(i8) = mirrorA(i8) * driftScale(i8)
+                mirrorA(look) = -(fixedBounds(look) - drift * driftScale(look))
+                lowerB(look) = mirrorA(look) * driftScale(look)
             End If
 
-            If i8 = 2 Then
+            If look = 2 Then
                 Call FillDensityGrid(lowerB(1), upperB(1), YSIMBARi(1), c2n, Ki)
             End If
 
-            If incrementalUpper(i8) < minimumSpend Then
-                boundB(i8) = -beta0
-                If boundB(i8) > maxBoundary Then
-                    boundB(i8) = maxBoundary
-                    incrementalUpper(i8) = alpha * EvaluateBoundaryIntegral(boundB(i8) * driftScale(i8), _
+            If incrementalUpper(look) < minimumSpend Then
+                boundB(look) = -beta0
+                If boundB(look) > maxBoundary Then
+                    boundB(look) = maxBoundary
+                    incrementalUpper(look) = alpha * EvaluateBoundaryIntegral(boundB(look) * driftScale(look), _
                                                                             c2n, _
-                                                                            Ki(i8 - 1), lowerB(i8 - 1), _
-                                                                            upperB(i8 - 1), tol, YSIMBARi(i8), integrationMode)
-                    cumulativeUpper(i8) = incrementalUpper(i8) + cumulativeUpper(i8 - 1)
-                    If (stageCount > i8) Then
-                        incrementalUpper(i8 + 1) = cumulativeUpper(i8 + 1) - cumulativeUpper(i8)
+                                                                            Ki(look - 1), lowerB(look - 1), _
+                                                                            upperB(look - 1), tol, YSIMBARi(look), integrationMode)
+                    cumulativeUpper(look) = incrementalUpper(look) + cumulativeUpper(look - 1)
+                    If (stageCount > look) Then
+                        incrementalUpper(look + 1) = cumulativeUpper(look + 1) - cumulativeUpper(look)
                     End If
                 End If
-                If boundB(i8) = -beta0 Then
-                    upperB(i8) = -beta0
-                    mirrorBounds(i8) = beta0
+                If boundB(look) = -beta0 Then
+                    upperB(look) = -beta0
+                    mirrorBounds(look) = beta0
                 Else
-                    upperB(i8) = boundB(i8) * driftScale(i8)
-                    mirrorBounds(i8) = -boundB(i8) + drift * driftScale(i8)
+                    upperB(look) = boundB(look) * driftScale(look)
+                    mirrorBounds(look) = -boundB(look) + drift * driftScale(look)
                 End If
-            ElseIf incrementalUpper(i8) = 1 Then
-                boundB(i8) = 0
-                upperB(i8) = boundB(i8) * YSIMBARi(i8)
-                mirrorBounds(i8) = -boundB(i8) + drift * driftScale(i8)
+            ElseIf incrementalUpper(look) = 1 Then
+                boundB(look) = 0
+                upperB(look) = boundB(look) * YSIMBARi(look)
+                mirrorBounds(look) = -boundB(look) + drift * driftScale(look)
             Else
-                Call SolveBoundaryRoot(c2n, Ki, i8, tol, _
-                                       incrementalUpper(i8) / alpha, YSIMBARi(i8), lowerB, upperB, integrationMode)
+                Call SolveBoundaryRoot(c2n, Ki, look, tol, _
+                                       incrementalUpper(look) / alpha, YSIMBARi(look), lowerB, upperB, integrationMode)
 
-                ' The solver's result in upperB(i8) is divided by driftScale(i8) to return to the
+                ' The solver's result in upperB(look) is divided by driftScale(look) to return to the
                 ' scale that maxBoundary uses.
-                boundB(i8) = upperB(i8) / driftScale(i8)
-                If boundB(i8) > maxBoundary Then
-                    boundB(i8) = maxBoundary
-                    incrementalUpper(i8) = alpha * EvaluateBoundaryIntegral(boundB(i8) * driftScale(i8), _
+                boundB(look) = upperB(look) / driftScale(look)
+                If boundB(look) > maxBoundary Then
+                    boundB(look) = maxBoundary
+                    incrementalUpper(look) = alpha * EvaluateBoundaryIntegral(boundB(look) * driftScale(look), _
                                                                             c2n, _
-                                                                            Ki(i8 - 1), lowerB(i8 - 1), _
-                                                                            upperB(i8 - 1), _
-                                                                            tol, YSIMBARi(i8), integrationMode)
+                                                                            Ki(look - 1), lowerB(look - 1), _
+                                                                            upperB(look - 1), _
+                                                                            tol, YSIMBARi(look), integrationMode)
 
-                    cumulativeUpper(i8) = incrementalUpper(i8) + cumulativeUpper(i8 - 1)
-                    If (stageCount > i8) Then
-                        incrementalUpper(i8 + 1) = cumulativeUpper(i8 + 1) - cumulativeUpper(i8)
+                    cumulativeUpper(look) = incrementalUpper(look) + cumulativeUpper(look - 1)
+                    If (stageCount > look) Then
+                        incrementalUpper(look + 1) = cumulativeUpper(look + 1) - cumulativeUpper(look)
                     End If
                 End If
 
-                upperB(i8) = boundB(i8) * driftScale(i8)
-                mirrorBounds(i8) = -boundB(i8) + drift * driftScale(i8)
+                upperB(look) = boundB(look) * driftScale(look)
+                mirrorBounds(look) = -boundB(look) + drift * driftScale(look)
             End If
 
-            Ki(i8) = Int((upperB(i8) - lowerB(i8)) / (tol * YSIMBARi(i8))) + 1
+            Ki(look) = Int((upperB(look) - lowerB(look)) / (tol * YSIMBARi(look))) + 1
 
-            If maxk < Ki(i8) + 1 Then
-                maxk = Ki(i8) + 1
+            If maxk < Ki(look) + 1 Then
+                maxk = Ki(look) + 1
                 ReDim Preserve c2n(maxk)
             End If
 
-            If (i8 <> stageCount) Then
-                Call IntegrateStageDensity(lowerB, upperB, i8, YSIMBARi(i8), tol, c2n, Ki)
+            If (look <> stageCount) Then
+                Call IntegrateStageDensity(lowerB, upperB, look, YSIMBARi(look), tol, c2n, Ki)
             End If
-        Next i8
+        Next look
 
     End Sub
 
@@ -527,7 +527,7 @@ Partial Module PowerBoundaryTools
                                              ByRef integrationMode As Integer, ByRef minimumSpend As Double, ByRef panel As ZENDEZO.PanelFrm)
         Dim notes As String
         Dim tol As Double
-        Dim i8 As Integer
+        Dim look As Integer
         Dim c2n() As Double
         Dim beta0 As Double
         Dim Ki() As Integer
@@ -603,87 +603,87 @@ Partial Module PowerBoundaryTools
             ReDim Preserve c2n(maxk)
         End If
 
-        For i8 = 2 To stageCount
+        For look = 2 To stageCount
 
-            StyleMapper.AppendLine(panel.RichTextBox_Notes, notes & StringTable.ReadString(1390138) & CStr(i8))
+            StyleMapper.AppendLine(panel.RichTextBox_Notes, notes & StringTable.ReadString(1390138) & CStr(look))
 
             ' The given upper bound for this stage sets the lower grid edge before the search
             ' reads lowerB.
-            If upperBounds(i8) = -beta0 Then
-                mirrorA(i8) = beta0
-                lowerB(i8) = beta0
+            If upperBounds(look) = -beta0 Then
+                mirrorA(look) = beta0
+                lowerB(look) = beta0
             Else
-                mirrorA(i8) = -(upperBounds(i8) - drift * driftScale(i8))
-                lowerB(i8) = mirrorA(i8) * driftScale(i8)
+                mirrorA(look) = -(upperBounds(look) - drift * driftScale(look))
+                lowerB(look) = mirrorA(look) * driftScale(look)
             End If
 
-            If i8 = 2 Then
+            If look = 2 Then
                 Call FillDensityGrid(lowerB(1), upperB(1), YSIMBARi(1), c2n, Ki)
             End If
 
             ' Spends below minimumSpend give the marker 10. If maxBoundary is under 10, the cap
             ' then forces a recomputed spend and a re-derived next increment.
-            If (incrementalLower(i8) < minimumSpend) Then
-                boundB(i8) = -beta0
-                If boundB(i8) > maxBoundary Then
-                    boundB(i8) = maxBoundary
-                    incrementalLower(i8) = alpha * EvaluateBoundaryIntegral(boundB(i8) * driftScale(i8), _
-                    c2n, Ki(i8 - 1), lowerB(i8 - 1), upperB(i8 - 1), tol, YSIMBARi(i8), integrationMode)
+            If (incrementalLower(look) < minimumSpend) Then
+                boundB(look) = -beta0
+                If boundB(look) > maxBoundary Then
+                    boundB(look) = maxBoundary
+                    incrementalLower(look) = alpha * EvaluateBoundaryIntegral(boundB(look) * driftScale(look), _
+                    c2n, Ki(look - 1), lowerB(look - 1), upperB(look - 1), tol, YSIMBARi(look), integrationMode)
 
-                    cumulativeLower(i8) = incrementalLower(i8) + cumulativeLower(i8 - 1)
-                    If (stageCount > i8) Then
-                        incrementalLower(i8 + 1) = cumulativeLower(i8 + 1) - cumulativeLower(i8)
+                    cumulativeLower(look) = incrementalLower(look) + cumulativeLower(look - 1)
+                    If (stageCount > look) Then
+                        incrementalLower(look + 1) = cumulativeLower(look + 1) - cumulativeLower(look)
                     End If
                 End If
-                If (boundB(i8) = -beta0) Then
-                    upperB(i8) = -beta0
-                    mirrorBounds(i8) = beta0
+                If (boundB(look) = -beta0) Then
+                    upperB(look) = -beta0
+                    mirrorBounds(look) = beta0
                 Else
-                    upperB(i8) = boundB(i8) * driftScale(i8)
-                    mirrorBounds(i8) = -boundB(i8) + drift * driftScale(i8)
+                    upperB(look) = boundB(look) * driftScale(look)
+                    mirrorBounds(look) = -boundB(look) + drift * driftScale(look)
                 End If
-            ElseIf incrementalLower(i8) = 1 Then
-                boundB(i8) = 0
-                upperB(i8) = boundB(i8) * YSIMBARi(i8)
-                mirrorBounds(i8) = -boundB(i8) + drift * driftScale(i8)
+            ElseIf incrementalLower(look) = 1 Then
+                boundB(look) = 0
+                upperB(look) = boundB(look) * YSIMBARi(look)
+                mirrorBounds(look) = -boundB(look) + drift * driftScale(look)
             Else
-                Call SolveBoundaryRoot(c2n, Ki, i8, tol, incrementalLower(i8) / alpha, YSIMBARi(i8), _
+                Call SolveBoundaryRoot(c2n, Ki, look, tol, incrementalLower(look) / alpha, YSIMBARi(look), _
                                        lowerB, upperB, integrationMode)
 
-                boundB(i8) = upperB(i8) / driftScale(i8)
-                If boundB(i8) > maxBoundary Then
-                    boundB(i8) = maxBoundary
+                boundB(look) = upperB(look) / driftScale(look)
+                If boundB(look) > maxBoundary Then
+                    boundB(look) = maxBoundary
 
-                    incrementalLower(i8) = alpha * EvaluateBoundaryIntegral(boundB(i8) * driftScale(i8), _
+                    incrementalLower(look) = alpha * EvaluateBoundaryIntegral(boundB(look) * driftScale(look), _
                                                                             c2n, _
-                                                                            Ki(i8 - 1), _
-                                                                            lowerB(i8 - 1), _
-                                                                            upperB(i8 - 1), _
-                                                                            tol, YSIMBARi(i8), integrationMode)
-                    cumulativeLower(i8) = incrementalLower(i8) + cumulativeLower(i8 - 1)
+                                                                            Ki(look - 1), _
+                                                                            lowerB(look - 1), _
+                                                                            upperB(look - 1), _
+                                                                            tol, YSIMBARi(look), integrationMode)
+                    cumulativeLower(look) = incrementalLower(look) + cumulativeLower(look - 1)
 
-                    If (stageCount > i8) Then
-                        incrementalLower(i8 + 1) = cumulativeLower(i8 + 1) - cumulativeLower(i8)
+                    If (stageCount > look) Then
+                        incrementalLower(look + 1) = cumulativeLower(look + 1) - cumulativeLower(look)
                     End If
                 End If
-                upperB(i8) = boundB(i8) * driftScale(i8)
-                mirrorBounds(i8) = -boundB(i8) + drift * driftScale(i8)
+                upperB(look) = boundB(look) * driftScale(look)
+                mirrorBounds(look) = -boundB(look) + drift * driftScale(look)
             End If
 
             ' Ki for this stage sizes the grid that IntegrateStageDensity carries into the next
             ' stage.
-            Ki(i8) = Int((upperB(i8) - lowerB(i8)) / (tol * YSIMBARi(i8))) + 1
+            Ki(look) = Int((upperB(look) - lowerB(look)) / (tol * YSIMBARi(look))) + 1
 
-            If maxk < Ki(i8) + 1 Then
-                maxk = Ki(i8) + 1
+            If maxk < Ki(look) + 1 Then
+                maxk = Ki(look) + 1
                 ReDim Preserve c2n(maxk)
             End If
 
-            If (i8 <> stageCount) Then
-                Call IntegrateStageDensity(lowerB, upperB, i8, YSIMBARi(i8), tol, c2n, Ki)
+            If (look <> stageCount) Then
+                Call IntegrateStageDensity(lowerB, upperB, look, YSIMBARi(look), tol, c2n, Ki)
             End If
 
-        Next i8
+        Next look
 
     End Sub
 
