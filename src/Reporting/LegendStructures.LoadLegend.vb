@@ -7,9 +7,9 @@ Partial Module LegendStructures
         ''' assumes one field per entry, but the entries here take 11 to 18 fields each. A record
         ''' that passes can still run past the end and throw from the array access.
         ''' </summary>
-        Private Shared Sub CheckEntryCount(ByVal lastEntry As Integer, ByVal index As Integer, ByVal s2() As String)
+        Private Shared Sub CheckEntryCount(ByVal lastEntry As Integer, ByVal index As Integer, ByVal fields() As String)
             ' every entry takes at least one field of the record
-            If lastEntry >= 0 AndAlso CLng(lastEntry) + 1 > CLng(s2.Length) - 1 - index Then
+            If lastEntry >= 0 AndAlso CLng(lastEntry) + 1 > CLng(fields.Length) - 1 - index Then
                 Throw New IndexOutOfRangeException()
             End If
         End Sub
@@ -21,9 +21,9 @@ Partial Module LegendStructures
         ''' </summary>
         Friend Sub LoadLegend(ByVal ver As Integer, ByVal s As String, Optional ByVal maxNumGLab As Integer = 17)
 
-            Dim s2() As String = {"|"}
+            Dim fields() As String = {"|"}
 
-            Dim count As Integer = SeriesModule.SplitByString(s, GlobalSettings.LocalizedTextFortyFour, s2)
+            Dim count As Integer = SeriesModule.SplitByString(s, GlobalSettings.LocalizedTextFortyFour, fields)
 
             ' ReDim without Preserve gives both branches fresh four-slot arrays with indices 0 to
             ' 3.
@@ -196,114 +196,114 @@ Partial Module LegendStructures
             Else
 
 
-                ' Index starts at zero and is raised before every read, so s2(0) is never read as
-                ' a setting and Version comes from s2(1). Each read takes the next field in turn.
+                ' Index starts at zero and is raised before every read, so fields(0) is never read as
+                ' a setting and Version comes from fields(1). Each read takes the next field in turn.
                 ' Inserting, removing or reordering one read shifts every field after it, and
                 ' existing records then load into the wrong settings.
                 Dim index As Integer = 0
 
                 index += 1
-                Version = CInt(NumberParser2.ParseNumericText(s2(index)))
+                Version = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                Active = CInt(NumberParser2.ParseNumericText(s2(index)))
+                Active = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                ActiveOnlyIfMultiGroups = CInt(NumberParser2.ParseNumericText(s2(index)))
+                ActiveOnlyIfMultiGroups = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                EntryDirection = CInt(NumberParser2.ParseNumericText(s2(index)))
+                EntryDirection = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                NumEntryOrder = CInt(NumberParser2.ParseNumericText(s2(index)))
-                CheckEntryCount(NumEntryOrder, index, s2)
+                NumEntryOrder = CInt(NumberParser2.ParseNumericText(fields(index)))
+                CheckEntryCount(NumEntryOrder, index, fields)
                 ReDim EntryOrder(NumEntryOrder)
                 Dim order As Integer
                 For order = 0 To NumEntryOrder
                     index += 1
-                    EntryOrder(order) = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    EntryOrder(order) = CInt(NumberParser2.ParseNumericText(fields(index)))
                 Next order
                 index += 1
-                Fill.Parse(s2(index))
+                Fill.Parse(fields(index))
                 index += 1
-                Frame.Parse(s2(index))
+                Frame.Parse(fields(index))
                 index += 1
-                FrameAddEnds.Deserialize(s2(index))
+                FrameAddEnds.Deserialize(fields(index))
                 index += 1
-                Height = CInt(NumberParser2.ParseNumericText(s2(index)))
+                Height = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                Inside = CInt(NumberParser2.ParseNumericText(s2(index)))
+                Inside = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                Label.Parse(s2(index))
+                Label.Parse(fields(index))
                 index += 1
-                Label2.Parse(s2(index))
+                Label2.Parse(fields(index))
                 index += 1
-                MarginInsideBetweenColumns = CInt(NumberParser2.ParseNumericText(s2(index)))
+                MarginInsideBetweenColumns = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                MarginInsideBetweenSymText = CInt(NumberParser2.ParseNumericText(s2(index)))
+                MarginInsideBetweenSymText = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
                 ' The record stores margins in the order 3, 0, 1, 2, for both MarginInside and
                 ' Margin. Keep this order to read existing records.
-                MarginInside(3) = CInt(NumberParser2.ParseNumericText(s2(index)))
+                MarginInside(3) = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                MarginInside(0) = CInt(NumberParser2.ParseNumericText(s2(index)))
+                MarginInside(0) = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                MarginInside(1) = CInt(NumberParser2.ParseNumericText(s2(index)))
+                MarginInside(1) = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                MarginInside(2) = CInt(NumberParser2.ParseNumericText(s2(index)))
+                MarginInside(2) = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                Margin(3) = CInt(NumberParser2.ParseNumericText(s2(index)))
+                Margin(3) = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                Margin(0) = CInt(NumberParser2.ParseNumericText(s2(index)))
+                Margin(0) = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                Margin(1) = CInt(NumberParser2.ParseNumericText(s2(index)))
+                Margin(1) = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                Margin(2) = CInt(NumberParser2.ParseNumericText(s2(index)))
+                Margin(2) = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                MarginBetweenRowSections = CInt(NumberParser2.ParseNumericText(s2(index)))
+                MarginBetweenRowSections = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                NumGroups = CInt(NumberParser2.ParseNumericText(s2(index)))
+                NumGroups = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                NumColumns = CInt(NumberParser2.ParseNumericText(s2(index)))
+                NumColumns = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                Order = CInt(NumberParser2.ParseNumericText(s2(index)))
+                Order = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                Position = CInt(NumberParser2.ParseNumericText(s2(index)))
+                Position = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                ShiftH = CInt(NumberParser2.ParseNumericText(s2(index)))
+                ShiftH = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                ShiftV = CInt(NumberParser2.ParseNumericText(s2(index)))
+                ShiftV = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                ShowFrame = CInt(NumberParser2.ParseNumericText(s2(index)))
+                ShowFrame = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                ShowFill = CInt(NumberParser2.ParseNumericText(s2(index)))
+                ShowFill = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                ShowGroups = CInt(NumberParser2.ParseNumericText(s2(index)))
+                ShowGroups = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                SpacingAfter = CInt(NumberParser2.ParseNumericText(s2(index)))
+                SpacingAfter = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                SpacingBefore = CInt(NumberParser2.ParseNumericText(s2(index)))
+                SpacingBefore = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                Transparency = CInt(NumberParser2.ParseNumericText(s2(index)))
+                Transparency = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                Width = CInt(NumberParser2.ParseNumericText(s2(index)))
+                Width = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                GLabColorSource = CInt(NumberParser2.ParseNumericText(s2(index)))
+                GLabColorSource = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                GLabWidthSource = CInt(NumberParser2.ParseNumericText(s2(index)))
+                GLabWidthSource = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                NumGLab = CInt(NumberParser2.ParseNumericText(s2(index)))
+                NumGLab = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                GLabTextSource = CInt(NumberParser2.ParseNumericText(s2(index)))
+                GLabTextSource = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                GLabSymDisplayType = CInt(NumberParser2.ParseNumericText(s2(index)))
+                GLabSymDisplayType = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                GLabUseActualSymSize = CInt(NumberParser2.ParseNumericText(s2(index)))
+                GLabUseActualSymSize = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                GLabLineDisplayType = CInt(NumberParser2.ParseNumericText(s2(index)))
+                GLabLineDisplayType = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                GLabLineSymSource = CInt(NumberParser2.ParseNumericText(s2(index)))
+                GLabLineSymSource = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                VertSpacingType = CInt(NumberParser2.ParseNumericText(s2(index)))
+                VertSpacingType = CInt(NumberParser2.ParseNumericText(fields(index)))
                 ' The check sits here, after the six header fields that follow NumGLab, so the
                 ' index it sees is the one the first group entry starts after.
-                CheckEntryCount(NumGLab, index, s2)
+                CheckEntryCount(NumGLab, index, fields)
                 ReDim GroupLabels(NumGLab)
                 ReDim GroupOrder(NumGLab)
                 Dim i As Integer
@@ -311,168 +311,168 @@ Partial Module LegendStructures
                 ' is interleaved with the entries rather than kept as a separate block.
                 For i = 0 To NumGLab
                     index += 1
-                    GroupLabels(i).TxT.Parse(s2(index))
+                    GroupLabels(i).TxT.Parse(fields(index))
                     index += 1
-                    GroupLabels(i).Title.Parse(s2(index))
+                    GroupLabels(i).Title.Parse(fields(index))
                     index += 1
-                    GroupLabels(i).CustomFont = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    GroupLabels(i).CustomFont = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    GroupLabels(i).CustomLabel = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    GroupLabels(i).CustomLabel = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    GroupLabels(i).CustomLayout = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    GroupLabels(i).CustomLayout = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    GroupLabels(i).CustomTitle = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    GroupLabels(i).CustomTitle = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    GroupLabels(i).CustomSize = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    GroupLabels(i).CustomSize = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    GroupLabels(i).Show = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    GroupLabels(i).Show = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    GroupLabels(i).Length = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    GroupLabels(i).Length = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    GroupLabels(i).Width = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    GroupLabels(i).Width = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    GroupLabels(i).SymbolSize = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    GroupLabels(i).SymbolSize = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    GroupLabels(i).NewColumn = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    GroupLabels(i).NewColumn = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    GroupLabels(i).ShowVertSpace = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    GroupLabels(i).ShowVertSpace = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    GroupLabels(i).VerticalSpace = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    GroupLabels(i).VerticalSpace = CInt(NumberParser2.ParseNumericText(fields(index)))
                     ' Group, text and symbol entries have no RefLineLabel field and set it to an
                     ' empty string instead.
                     GroupLabels(i).RefLineLabel = ""
                     index += 1
-                    GroupOrder(i) = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    GroupOrder(i) = CInt(NumberParser2.ParseNumericText(fields(index)))
                 Next i
                 index += 1
-                NumTLab = CInt(NumberParser2.ParseNumericText(s2(index)))
+                NumTLab = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                TLabColorSource = CInt(NumberParser2.ParseNumericText(s2(index)))
+                TLabColorSource = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                TLabDisplayAsSquares = CInt(NumberParser2.ParseNumericText(s2(index)))
+                TLabDisplayAsSquares = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                TLabUseActualSymSize = CInt(NumberParser2.ParseNumericText(s2(index)))
+                TLabUseActualSymSize = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                TLabWidthSource = CInt(NumberParser2.ParseNumericText(s2(index)))
-                CheckEntryCount(NumTLab, index, s2)
+                TLabWidthSource = CInt(NumberParser2.ParseNumericText(fields(index)))
+                CheckEntryCount(NumTLab, index, fields)
                 ReDim TextLabels(NumTLab)
                 ' Each text entry takes 18 fields. Length comes before Show here, the reverse of
                 ' group entries, so the field orders of the label kinds differ and cannot be
                 ' shared.
                 For i = 0 To NumTLab
                     index += 1
-                    TextLabels(i).TxT.Parse(s2(index))
+                    TextLabels(i).TxT.Parse(fields(index))
                     index += 1
-                    TextLabels(i).Title.Parse(s2(index))
+                    TextLabels(i).Title.Parse(fields(index))
                     index += 1
-                    TextLabels(i).CustomFont = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    TextLabels(i).CustomFont = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    TextLabels(i).CustomLayout = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    TextLabels(i).CustomLayout = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    TextLabels(i).CustomTitle = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    TextLabels(i).CustomTitle = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    TextLabels(i).CustomLength = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    TextLabels(i).CustomLength = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    TextLabels(i).CustomWidth = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    TextLabels(i).CustomWidth = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    TextLabels(i).Length = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    TextLabels(i).Length = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    TextLabels(i).Show = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    TextLabels(i).Show = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    TextLabels(i).ShowByGroups = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    TextLabels(i).ShowByGroups = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    TextLabels(i).LabelOrder = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    TextLabels(i).LabelOrder = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
                     ' CombiningText is stored as the raw field, with no numeric or text parsing.
-                    TextLabels(i).CombiningText = s2(index)
+                    TextLabels(i).CombiningText = fields(index)
                     index += 1
-                    TextLabels(i).ShowSymbols = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    TextLabels(i).ShowSymbols = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    TextLabels(i).Width = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    TextLabels(i).Width = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    TextLabels(i).SymbolSize = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    TextLabels(i).SymbolSize = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    TextLabels(i).NewColumn = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    TextLabels(i).NewColumn = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    TextLabels(i).ShowVertSpace = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    TextLabels(i).ShowVertSpace = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    TextLabels(i).VerticalSpace = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    TextLabels(i).VerticalSpace = CInt(NumberParser2.ParseNumericText(fields(index)))
                     TextLabels(i).RefLineLabel = ""
                 Next i
                 index += 1
-                NumVLab = CInt(NumberParser2.ParseNumericText(s2(index)))
+                NumVLab = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                VLabColorSource = CInt(NumberParser2.ParseNumericText(s2(index)))
+                VLabColorSource = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                VLabWidthSource = CInt(NumberParser2.ParseNumericText(s2(index)))
-                CheckEntryCount(NumVLab, index, s2)
+                VLabWidthSource = CInt(NumberParser2.ParseNumericText(fields(index)))
+                CheckEntryCount(NumVLab, index, fields)
                 ReDim ValueLabels2(NumVLab)
                 ' Each value entry takes 14 fields. This is the only label kind that reads
                 ' RefLineLabel from the record.
                 For i = 0 To NumVLab
                     index += 1
-                    ValueLabels2(i).TxT.Parse(s2(index))
+                    ValueLabels2(i).TxT.Parse(fields(index))
                     index += 1
-                    ValueLabels2(i).Title.Parse(s2(index))
+                    ValueLabels2(i).Title.Parse(fields(index))
                     index += 1
-                    ValueLabels2(i).CustomFont = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    ValueLabels2(i).CustomFont = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    ValueLabels2(i).CustomLayout = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    ValueLabels2(i).CustomLayout = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    ValueLabels2(i).CustomTitle = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    ValueLabels2(i).CustomTitle = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    ValueLabels2(i).CustomLength = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    ValueLabels2(i).CustomLength = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    ValueLabels2(i).CustomWidth = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    ValueLabels2(i).CustomWidth = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    ValueLabels2(i).Length = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    ValueLabels2(i).Length = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    ValueLabels2(i).Show = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    ValueLabels2(i).Show = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    ValueLabels2(i).Width = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    ValueLabels2(i).Width = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    ValueLabels2(i).RefLineLabel = s2(index)
+                    ValueLabels2(i).RefLineLabel = fields(index)
                     index += 1
-                    ValueLabels2(i).NewColumn = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    ValueLabels2(i).NewColumn = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    ValueLabels2(i).ShowVertSpace = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    ValueLabels2(i).ShowVertSpace = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    ValueLabels2(i).VerticalSpace = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    ValueLabels2(i).VerticalSpace = CInt(NumberParser2.ParseNumericText(fields(index)))
                 Next i
                 index += 1
-                NumSLab = CInt(NumberParser2.ParseNumericText(s2(index)))
+                NumSLab = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                SLabColorSource = CInt(NumberParser2.ParseNumericText(s2(index)))
+                SLabColorSource = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                SLabDisplayAsSquares = CInt(NumberParser2.ParseNumericText(s2(index)))
+                SLabDisplayAsSquares = CInt(NumberParser2.ParseNumericText(fields(index)))
                 index += 1
-                SLabUseActualSymSize = CInt(NumberParser2.ParseNumericText(s2(index)))
-                CheckEntryCount(NumSLab, index, s2)
+                SLabUseActualSymSize = CInt(NumberParser2.ParseNumericText(fields(index)))
+                CheckEntryCount(NumSLab, index, fields)
                 ReDim SymbolLabels(NumSLab)
                 ' Each symbol entry takes 11 fields.
                 For i = 0 To NumSLab
                     index += 1
-                    SymbolLabels(i).TxT.Parse(s2(index))
+                    SymbolLabels(i).TxT.Parse(fields(index))
                     index += 1
-                    SymbolLabels(i).Title.Parse(s2(index))
+                    SymbolLabels(i).Title.Parse(fields(index))
                     index += 1
-                    SymbolLabels(i).CustomFont = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    SymbolLabels(i).CustomFont = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    SymbolLabels(i).CustomLayout = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    SymbolLabels(i).CustomLayout = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    SymbolLabels(i).CustomTitle = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    SymbolLabels(i).CustomTitle = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    SymbolLabels(i).CustomSize = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    SymbolLabels(i).CustomSize = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    SymbolLabels(i).Show = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    SymbolLabels(i).Show = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    SymbolLabels(i).SymbolSize = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    SymbolLabels(i).SymbolSize = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    SymbolLabels(i).NewColumn = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    SymbolLabels(i).NewColumn = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    SymbolLabels(i).ShowVertSpace = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    SymbolLabels(i).ShowVertSpace = CInt(NumberParser2.ParseNumericText(fields(index)))
                     index += 1
-                    SymbolLabels(i).VerticalSpace = CInt(NumberParser2.ParseNumericText(s2(index)))
+                    SymbolLabels(i).VerticalSpace = CInt(NumberParser2.ParseNumericText(fields(index)))
                     SymbolLabels(i).RefLineLabel = ""
                 Next i
 
