@@ -11,7 +11,6 @@ Module PageLayouts3
 	Public Sub BuildPage(ByRef Cnt As Integer, ByRef s As String, ByRef G As Integer, ByRef H As String(), ByRef d As PanelLoader.LayoutState)
 
 
-		Dim ABQ As String
 
 
 		' A branch with no body returns s, G and H exactly as they were passed in.
@@ -195,9 +194,8 @@ Module PageLayouts3
 				d.Push(125, 200)
 				H(249) = d.BuildHeadingPanel(StringTable.ReadString(655224), 0, 0, 0)
 
-				ABQ = StringTable.ReadString(671059)
 
-				H(40) = d.BuildNumericLine(ZENDEZO.Enums._ButtonType.List_1, StringTable.ReadString(655439), 0, 631, 1511, 0, 0, 0, ABQ, 0, 0, 0)
+				H(40) = d.BuildNumericLine(ZENDEZO.Enums._ButtonType.List_1, StringTable.ReadString(655439), 0, 631, 1511, 0, 0, 0, StringTable.ReadString(671059), 0, 0, 0)
 
 				H(14) = d.BuildTextBoxLine(ZENDEZO.Enums._ButtonType.TextBoxSingleVar_5, StringTable.ReadString(655470), StringTable.ReadString(574783), 1509, 0, 0, 0, "", 0, 0, 0)
 
