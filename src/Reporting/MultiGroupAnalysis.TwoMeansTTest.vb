@@ -276,7 +276,7 @@ Partial Module MultiGroupAnalysis
 
 		' The row count is one higher than in WriteBootstrapTable, matching the row appended after
 		' the loop.
-		AutoReportModule.WriteCell(title, 0, table, rowCount + 2, False, True, "", CStr("Elapsed time: "), 0)
+		AutoReportModule.WriteCell(title, 0, table, rowCount + 2, False, True, "", "Elapsed time: ", 0)
 		For row = 1 To rowCount
 
 			' ReDim clears the previous row's cells, so rows past five leave the summary columns
@@ -366,7 +366,7 @@ Partial Module MultiGroupAnalysis
 			rowCount = 5
 		End If
 
-		AutoReportModule.WriteCell(title, 0, table, rowCount + 1, False, True, "", CStr("Elapsed time: "), 0)
+		AutoReportModule.WriteCell(title, 0, table, rowCount + 1, False, True, "", "Elapsed time: ", 0)
 		For row = 1 To rowCount
 
 			ReDim cells(6)

@@ -375,12 +375,12 @@ Namespace Reporting
 			Dim j As Object
 			' Exactly -1.7E+308 is stored as Nothing rather than as a number. Any other value is
 			' boxed as it is.
-			If d = -1.7E+308 Then j = Nothing Else j = CType(d, Object)
+			If d = -1.7E+308 Then j = Nothing Else j = d
 			StoreValue(j, e, g, i)
 		End Sub
 
 		Public Sub StoreInteger(ByVal d As Integer, ByVal e As Integer, ByVal g As Int32, Optional ByVal i As Int32 = 0)
-			Dim j As Object = CType(d, Object)
+			Dim j As Object = d
 			StoreValue(j, e, g, i)
 		End Sub
 
