@@ -17,7 +17,7 @@ Partial Module MosaicPlotting
         Dim I, j, ix, iy, iout As Integer
         Dim PlotTitleGrp, HiScale, BLevel, TopPlot As Integer
         Dim ixmin, ixmax, iymin, iymax As Integer
-        Dim i3, i4, i5, i6, iio, o9 As Integer
+        Dim i3, i4, i5, i6, iio, drawStep As Integer
         Dim HiTitleScale, LoIndepScale, NumNumbers, IndexCount As Integer
         Dim CurGroup() As Integer
         Dim XYPlotData() As LegendStructures.PlotArrayType
@@ -514,10 +514,10 @@ Partial Module MosaicPlotting
                         Exit Sub
                     End If
 
-                    o9 = CurGroup(e.Order(iio))
+                    drawStep = CurGroup(e.Order(iio))
 
                     'write out appropriate information to meta file
-                    Select Case o9
+                    Select Case drawStep
                         Case 0    'titles
                             PlotRenderer3.DrawTextLineOffset(e.Meta.AxisLoc(BLevel), e.Meta.AxisLoc(TopPlot), e.Meta.iPlot(BLevel), e.Meta.iPlot(TopPlot), e.Meta.Title1(PlotTitleGrp), PlotTitleGrp, e.Labs.Title1(PlotTitleGrp), g1)
                             PlotRenderer3.DrawTextLineOffset(e.Meta.AxisLoc(BLevel), e.Meta.AxisLoc(TopPlot), e.Meta.iPlot(BLevel), e.Meta.iPlot(TopPlot), e.Meta.Title2(PlotTitleGrp), PlotTitleGrp, e.Labs.Title2(PlotTitleGrp), g1)
@@ -547,18 +547,18 @@ Partial Module MosaicPlotting
                             If e.Axis(e.Meta.LoVert).Ref.Active Then ChartRenderer2.DrawAxisLabels(e.Axis(e.Meta.LoVert), g1, False)
                             If e.Axis(e.Meta.HiVert).Ref.Active Then ChartRenderer2.DrawAxisLabels(e.Axis(e.Meta.HiVert), g1, False)
 
-                        ' Steps 4 to 6 all draw cells; o9 tells DrawMosaicCells which layer to
+                        ' Steps 4 to 6 all draw cells; drawStep tells DrawMosaicCells which layer to
                         ' draw.
                         Case 4
                             'plots all the data in plot panels
-                            DrawMosaicCells(o9, e, g1)
+                            DrawMosaicCells(drawStep, e, g1)
 
                         Case 5
                             'plots all the data in plot panels
-                            DrawMosaicCells(o9, e, g1)
+                            DrawMosaicCells(drawStep, e, g1)
 
                         Case 6
-                            DrawMosaicCells(o9, e, g1)
+                            DrawMosaicCells(drawStep, e, g1)
 
                         Case 7    'legend
                             If e.Legend.ShowLegend Then DrawLegend(e, g1)
