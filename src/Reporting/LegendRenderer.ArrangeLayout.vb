@@ -11,7 +11,7 @@ Namespace Reporting
             Dim yPos As Integer
             Dim uCount As Integer
             Dim tmp As Integer
-            Dim tmp2 As Integer
+            Dim axisSpan As Integer
             Dim Top As Integer
             Dim Left As Integer
             Dim Bottom As Integer
@@ -363,9 +363,9 @@ Namespace Reporting
                 Else
                     d.Legend.Top = d.Meta.AxisLoc(Top)
                 End If
-                tmp2 = Math.Abs(d.Meta.AxisLoc(Left) - d.Meta.AxisLoc(Right))
-                If tmp2 > d.Legend.Width Then
-                    d.Legend.Left = CInt(d.Meta.AxisLoc(Left) + ((tmp2 - d.Legend.Width) / 2))
+                axisSpan = Math.Abs(d.Meta.AxisLoc(Left) - d.Meta.AxisLoc(Right))
+                If axisSpan > d.Legend.Width Then
+                    d.Legend.Left = CInt(d.Meta.AxisLoc(Left) + ((axisSpan - d.Legend.Width) / 2))
                 Else
                     d.Legend.Left = d.Meta.AxisLoc(Left)
                 End If
@@ -446,17 +446,17 @@ Namespace Reporting
                             d.Legend.Left = d.Meta.AxisLoc(Left) + d.Legend.Margin(Left)
                         End If
                     Case 1, 4
-                        tmp2 = Math.Abs(d.Meta.AxisLoc(Left) - d.Meta.AxisLoc(Right))
-                        If tmp2 > d.Legend.Width Then
-                            d.Legend.Left = CInt(d.Meta.AxisLoc(Left) + ((tmp2 - d.Legend.Width) / 2))
+                        axisSpan = Math.Abs(d.Meta.AxisLoc(Left) - d.Meta.AxisLoc(Right))
+                        If axisSpan > d.Legend.Width Then
+                            d.Legend.Left = CInt(d.Meta.AxisLoc(Left) + ((axisSpan - d.Legend.Width) / 2))
                         Else
                             d.Legend.Left = d.Meta.AxisLoc(Left)
                         End If
                     Case 2, 5
                         If d.Legend.Inside = 0 Then
-                            tmp2 = Math.Abs(d.Meta.AxisLoc(Left) - d.Meta.AxisLoc(Right))
-                            If tmp2 > d.Legend.Width Then
-                                d.Legend.Left = d.Meta.AxisLoc(Left) + (tmp2 - d.Legend.Width)
+                            axisSpan = Math.Abs(d.Meta.AxisLoc(Left) - d.Meta.AxisLoc(Right))
+                            If axisSpan > d.Legend.Width Then
+                                d.Legend.Left = d.Meta.AxisLoc(Left) + (axisSpan - d.Legend.Width)
                             Else
                                 d.Legend.Left = d.Meta.AxisLoc(Left)
                             End If
