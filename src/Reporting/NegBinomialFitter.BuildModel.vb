@@ -257,13 +257,13 @@ Namespace Reporting
             Y.Mdl.VLab(0) = "Response"
 
             ReDim _varValues(Y.NumVars)
-            _maxObservations = 0
+            _maxVarNo = 0
             For K = 1 To Y.NumVars
                 Y.Mdl.VLab(K) = ProcDataHelpers.GetVarDisplayName(Y.Mdl.Vars(K), _termFactorIndex, 0)
                 _varValues(K) = Y.Mdl.Vars(K).Var.Clone
                 ' This keeps the highest variable number among the model variables, not a count of
                 ' rows.
-                If _maxObservations < Y.Mdl.Vars(K).Var.VarNo Then _maxObservations = Y.Mdl.Vars(K).Var.VarNo
+                If _maxVarNo < Y.Mdl.Vars(K).Var.VarNo Then _maxVarNo = Y.Mdl.Vars(K).Var.VarNo
             Next K
 
             ' Choices 0 to 4 give MaxOrder 1, 2, 3, 4 and 0. Choice 5 gives MaxOrder 5, which

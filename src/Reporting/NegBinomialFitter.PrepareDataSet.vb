@@ -33,7 +33,7 @@ Namespace Reporting
 				_maxValues(statCol) = -1.7E+308
 			Next statCol
 			d.SumWeights = 0
-			ReDim _dataValues(_maxObservations)
+			ReDim _dataValues(_maxVarNo)
 			ReDim varNos(d.NumVars)
 			For varIdx = 1 To d.NumVars
 				varNos(varIdx) = d.Mdl.Vars(varIdx).Var.VarNo

@@ -46,7 +46,7 @@ Friend Partial NotInheritable Class NegBinomialFitter
    ''' reading _zeroValue before assignment gives 1000000000, not 0.
    ''' </summary>
    Private _zeroValue As Double = 1000000000
-   Private _maxObservations As Integer
+   Private _maxVarNo As Integer
    Private _maxValues() As Double
    Private _rowLimit As Integer
    Private _sums() As Double
