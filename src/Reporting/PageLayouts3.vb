@@ -246,42 +246,43 @@ Module PageLayouts3
 				d.Push(135, 420, -1, True)
 				H(32) = d.BuildHeadingPanel(StringTable.ReadString(671554), 0, 0, 0)
 
-				' Nine runs of 35 values each. B17 covers 132..166, B18 covers 167..201, and so on
-				' up to B25, which covers 412..446. Each run matches the H slots of one seven-row
-				' caption block below (7 rows × 5 cells = 35), so these starts and counts must
-				' change along with the table.
-				Dim B17 As String = BuildNegativeRange(132, 35, False)
-				Dim B18 As String = BuildNegativeRange(167, 35, False)
-				Dim B19 As String = BuildNegativeRange(202, 35, False)
-				Dim B20 As String = BuildNegativeRange(237, 35, False)
-				Dim B21 As String = BuildNegativeRange(272, 35, False)
-				Dim B22 As String = BuildNegativeRange(307, 35, False)
-				Dim B23 As String = BuildNegativeRange(342, 35, False)
-				Dim B24 As String = BuildNegativeRange(377, 35, False)
-				Dim B25 As String = BuildNegativeRange(412, 35, False)
+				' Nine runs of 35 values each. block1Slots covers 132..166, block2Slots covers
+				' 167..201, and so on up to block9Slots, which covers 412..446. Each run matches the
+				' H slots of one seven-row caption block below (7 rows × 5 cells = 35), so these
+				' starts and counts must change along with the table.
+				Dim block1Slots As String = BuildNegativeRange(132, 35, False)
+				Dim block2Slots As String = BuildNegativeRange(167, 35, False)
+				Dim block3Slots As String = BuildNegativeRange(202, 35, False)
+				Dim block4Slots As String = BuildNegativeRange(237, 35, False)
+				Dim block5Slots As String = BuildNegativeRange(272, 35, False)
+				Dim block6Slots As String = BuildNegativeRange(307, 35, False)
+				Dim block7Slots As String = BuildNegativeRange(342, 35, False)
+				Dim block8Slots As String = BuildNegativeRange(377, 35, False)
+				Dim block9Slots As String = BuildNegativeRange(412, 35, False)
 
 				Dim bl As String = StringTable.ReadString(671579)
 				Dim B3 As String = StringTable.ReadString(671596)
 
 
-				' Each of the nine list entries holds every run except one. y leaves out B17, B4
-				' leaves out B18, B8 leaves out B19, and so on up to B13, which leaves out B25.
+				' Each of the nine list entries holds every run except one. y leaves out
+				' block1Slots, withoutBlock2 leaves out block2Slots, and so on up to withoutBlock9,
+				' which leaves out block9Slots.
 				' Entry n therefore leaves out caption block n, and the order here must follow the
 				' order of the blocks.
-				Dim y As String = StringTable.ReadString(671613) & bl & B3 & B18 & B19 & B20 & B21 & B22 & B23 & B24 & B25 & StringTable.ReadString(37484)
-				Dim B4 As String = B3 & B17 & B19 & B20 & B21 & B22 & B23 & B24 & B25 & StringTable.ReadString(37484)
-				Dim B8 As String = bl & B17 & B18 & B20 & B21 & B22 & B23 & B24 & B25 & StringTable.ReadString(37484)
-				Dim B15 As String = B3 & B17 & B18 & B19 & B21 & B22 & B23 & B24 & B25 & StringTable.ReadString(37484)
-				Dim B9 As String = bl & B17 & B18 & B19 & B20 & B22 & B23 & B24 & B25 & StringTable.ReadString(37484)
-				Dim B10 As String = B17 & B18 & B19 & B20 & B21 & B23 & B24 & B25 & StringTable.ReadString(37484)
-				Dim B11 As String = B17 & B18 & B19 & B20 & B21 & B22 & B24 & B25 & StringTable.ReadString(37484)
-				Dim B12 As String = B17 & B18 & B19 & B20 & B21 & B22 & B23 & B25 & StringTable.ReadString(37484)
+				Dim y As String = StringTable.ReadString(671613) & bl & B3 & block2Slots & block3Slots & block4Slots & block5Slots & block6Slots & block7Slots & block8Slots & block9Slots & StringTable.ReadString(37484)
+				Dim withoutBlock2 As String = B3 & block1Slots & block3Slots & block4Slots & block5Slots & block6Slots & block7Slots & block8Slots & block9Slots & StringTable.ReadString(37484)
+				Dim withoutBlock3 As String = bl & block1Slots & block2Slots & block4Slots & block5Slots & block6Slots & block7Slots & block8Slots & block9Slots & StringTable.ReadString(37484)
+				Dim withoutBlock4 As String = B3 & block1Slots & block2Slots & block3Slots & block5Slots & block6Slots & block7Slots & block8Slots & block9Slots & StringTable.ReadString(37484)
+				Dim withoutBlock5 As String = bl & block1Slots & block2Slots & block3Slots & block4Slots & block6Slots & block7Slots & block8Slots & block9Slots & StringTable.ReadString(37484)
+				Dim withoutBlock6 As String = block1Slots & block2Slots & block3Slots & block4Slots & block5Slots & block7Slots & block8Slots & block9Slots & StringTable.ReadString(37484)
+				Dim withoutBlock7 As String = block1Slots & block2Slots & block3Slots & block4Slots & block5Slots & block6Slots & block8Slots & block9Slots & StringTable.ReadString(37484)
+				Dim withoutBlock8 As String = block1Slots & block2Slots & block3Slots & block4Slots & block5Slots & block6Slots & block7Slots & block9Slots & StringTable.ReadString(37484)
 				' The last entry has no trailing row terminator. All the others end with one.
-				Dim B13 As String = B3 & B17 & B18 & B19 & B20 & B21 & B22 & B23 & B24
+				Dim withoutBlock9 As String = B3 & block1Slots & block2Slots & block3Slots & block4Slots & block5Slots & block6Slots & block7Slots & block8Slots
 
-				Dim B14 As String = y & B4 & B8 & B15 & B9 & B10 & B11 & B12 & B13
+				Dim blockList As String = y & withoutBlock2 & withoutBlock3 & withoutBlock4 & withoutBlock5 & withoutBlock6 & withoutBlock7 & withoutBlock8 & withoutBlock9
 
-				H(51) = d.BuildNumericLine(ZENDEZO.Enums._ButtonType.List_1, StringTable.ReadString(671624), 0, 1392, 294, 550, 0, 60, B14, 0, 0, 0)
+				H(51) = d.BuildNumericLine(ZENDEZO.Enums._ButtonType.List_1, StringTable.ReadString(671624), 0, 1392, 294, 550, 0, 60, blockList, 0, 0, 0)
 
 				' This runs before the caption table, so slot 124 has to stay below the first
 				' caption slot, 132.
