@@ -17,7 +17,7 @@ Partial Module LegendStructures
             Dim szTemp As FillStructure
             Dim sz2Temp As LineGroupsStructure
             Dim aTemp As LineAddEndsType
-            Dim Temp44 As TextLineStructure
+            Dim labelCopy As TextLineStructure
             Dim numTemp As NumberFormatStructure
 
             'Copy.
@@ -62,10 +62,10 @@ Partial Module LegendStructures
             N.VertSpacingType = VertSpacingType
             N.Height = Height
             N.Inside = Inside
-            Temp44 = Label.Clone
-            N.Label = Temp44
-            Temp44 = Label2.Clone
-            N.Label2 = Temp44
+            labelCopy = Label.Clone
+            N.Label = labelCopy
+            labelCopy = Label2.Clone
+            N.Label2 = labelCopy
             N.Left = Left
             N.MarginInsideBetweenColumns = MarginInsideBetweenColumns
             N.MarginInsideBetweenSymText = MarginInsideBetweenSymText
