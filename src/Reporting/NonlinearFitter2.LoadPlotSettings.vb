@@ -193,20 +193,20 @@ ByRef panelForm As ZENDEZO.PanelFrm)
         ChartHelpers.PollForCancel()
         ' Turns the confidence percent into alpha. For example, 95 gives 0.05.
         Fit.FPT.Alpha = (100.0 - SpecialFunctions.ToDouble2(PanelObjects(4).V(0))) / 100.0
-        SpareInt28 = CInt(PanelObjects(89).V(0))
-        SpareInt29 = CInt(PanelObjects(90).V(0))
-        SpareInt26 = CInt(PanelObjects(59).V(0))
-        SpareInt27 = CInt(PanelObjects(60).V(0))
-        SpareInt30 = CInt(PanelObjects(87).V(0))
-        SpareInt31 = CInt(PanelObjects(88).V(0))
+        ShowResidualProbPlot = CInt(PanelObjects(89).V(0))
+        ShowTransformedResidualProbPlot = CInt(PanelObjects(90).V(0))
+        ShowFitPlot = CInt(PanelObjects(59).V(0))
+        ShowTransformedFitPlot = CInt(PanelObjects(60).V(0))
+        ShowResidualPlot = CInt(PanelObjects(87).V(0))
+        ShowTransformedResidualPlot = CInt(PanelObjects(88).V(0))
         Fit.FPT.NumFpts = CInt(SpecialFunctions.ToDouble2(PanelObjects(55).V(0)))
 
         ' The three outputs labelled with the transformed y (LabTranY) are skipped when YTransNo
         ' is 6.
         If (Fit.FPT.YTransNo = 6) Then
-            SpareInt29 = 0
-            SpareInt31 = 0
-            SpareInt27 = 0
+            ShowTransformedResidualProbPlot = 0
+            ShowTransformedResidualPlot = 0
+            ShowTransformedFitPlot = 0
         End If
 
         lateArgs = New Object() {PanelObjects(45).V(0)}
@@ -330,7 +330,7 @@ ByRef panelForm As ZENDEZO.PanelFrm)
         ' to.
         Fit.AllocateWmfNames(3)
 
-        If (SpareInt26 <> 0) Then
+        If (ShowFitPlot <> 0) Then
             panelIndex = 124
             Fit.FPT.FuncType = 1
             Fit.FPT.RoutineSet = 1
@@ -363,7 +363,7 @@ ByRef panelForm As ZENDEZO.PanelFrm)
         End If
 
         ChartHelpers.PollForCancel()
-        If (SpareInt27 <> 0) Then
+        If (ShowTransformedFitPlot <> 0) Then
             residPanel = 68
             Fit.FPT.FuncType = 2
             Fit.FPT.RoutineSet = 1
@@ -386,7 +386,7 @@ ByRef panelForm As ZENDEZO.PanelFrm)
         End If
 
         ChartHelpers.PollForCancel()
-        If (SpareInt30 <> 0) Then
+        If (ShowResidualPlot <> 0) Then
             plotPanel = 128
             residSettings.EditInteractive = CInt(PanelObjects(129).V(0))
             ListSamples.LoadDefaultSizes(residSettings.VariableLabels, 0)
@@ -437,7 +437,7 @@ ByRef panelForm As ZENDEZO.PanelFrm)
         End If
 
         ChartHelpers.PollForCancel()
-        If (SpareInt31 <> 0) Then
+        If (ShowTransformedResidualPlot <> 0) Then
             plotPanel2 = 72
             obsSettings.EditInteractive = CInt(PanelObjects(73).V(0))
             ListSamples.LoadDefaultSizes(obsSettings.VariableLabels, 0)
@@ -488,7 +488,7 @@ ByRef panelForm As ZENDEZO.PanelFrm)
         End If
 
         ChartHelpers.PollForCancel()
-        If (SpareInt28 <> 0) Then
+        If (ShowResidualProbPlot <> 0) Then
             Fit.FPT.DataType = 1
             Fit.FPT.InSp.Offset = 60
             ' YVar is switched to the y variable only for this plot and restored afterwards. If an
@@ -519,7 +519,7 @@ ByRef panelForm As ZENDEZO.PanelFrm)
         End If
 
         ChartHelpers.PollForCancel()
-        If (SpareInt29 <> 0) Then
+        If (ShowTransformedResidualProbPlot <> 0) Then
             Fit.FPT.DataType = 2
             Fit.FPT.InSp.Offset = 60
             ReDim sortIndex2(Fit.FPT.NumObs)

@@ -11,11 +11,11 @@ Namespace Reporting
             End If
         End Sub
         Private Sub UpdateResiduals()
-            SpareInt17 = 0
+            XMissing = 0
             If TransformedX(ObsLoopIndex) = -1.7E+308 Then
-                SpareInt17 = 1
+                XMissing = 1
             End If
-            If SpareInt17 = 1 Then
+            If XMissing = 1 Then
                 Estimate = -1.7E+308
                 LastObsValue = -1.7E+308
                 ObsValues(ObsLoopIndex) = -1.7E+308
@@ -86,24 +86,24 @@ Namespace Reporting
             If ErrorMessage <> "" Then Exit Sub
             ' When storage is inactive, nothing is computed or written, not even the header.
             If GlobalSettings.CurrentProcDataStorage.Active = False Then Exit Sub
-            For SpareInt40 = 1 To Fit.FPT.NumObs
+            For RowNo = 1 To Fit.FPT.NumObs
                 ComputeObservation()
                 For ParamIndex = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
                     If GlobalSettings.CurrentProcDataStorage.ItemIsActive(ParamIndex) = True Then
                         ' Column 1 holds the fit, 2 the lower limit, 3 the upper limit and 4 the
                         ' residual.
                         If ParamIndex = 1 Then
-                            ProcDataHelpers.StoreDouble(Estimate, SpareInt40, ParamIndex, 0)
+                            ProcDataHelpers.StoreDouble(Estimate, RowNo, ParamIndex, 0)
                         ElseIf ParamIndex = 2 Then
-                            ProcDataHelpers.StoreDouble(LowerLimit, SpareInt40, ParamIndex, 0)
+                            ProcDataHelpers.StoreDouble(LowerLimit, RowNo, ParamIndex, 0)
                         ElseIf ParamIndex = 3 Then
-                            ProcDataHelpers.StoreDouble(UpperLimit, SpareInt40, ParamIndex, 0)
+                            ProcDataHelpers.StoreDouble(UpperLimit, RowNo, ParamIndex, 0)
                         ElseIf ParamIndex = 4 Then
-                            ProcDataHelpers.StoreDouble(Residual, SpareInt40, ParamIndex, 0)
+                            ProcDataHelpers.StoreDouble(Residual, RowNo, ParamIndex, 0)
                         End If
                     End If
                 Next ParamIndex
-            Next SpareInt40
+            Next RowNo
             ProcDataHelpers.WriteReportHeader(OwnerPanel, ReportSession, "")
         End Sub
         Private Sub RegisterColumns()
@@ -116,11 +116,11 @@ Namespace Reporting
             End If
         End Sub
         Private Sub ComputeObservation()
-            ObservedY = FitRoutines.BackTransformY(Fit.FPT.YTransNo, TransformedY(SpareInt40))
-            If TransformedX(SpareInt40) <> -1.7E+308 Then
+            ObservedY = FitRoutines.BackTransformY(Fit.FPT.YTransNo, TransformedY(RowNo))
+            If TransformedX(RowNo) <> -1.7E+308 Then
                 'reset counter
                 ObsLoopIndex = 0
-                TransformedX(0) = TransformedX(SpareInt40)
+                TransformedX(0) = TransformedX(RowNo)
                 SpareValue7 = TransformedX(ObsLoopIndex)
                 For SpareInt22 = 2 To Fit.FPT.MaxPower
                     SpareValue7 *= TransformedX(ObsLoopIndex)
@@ -128,7 +128,7 @@ Namespace Reporting
                 Next
                 ComputeGradients()
                 Estimate = BaseEstimate
-                SpareValue8 = FitRoutines.BackTransformY(Fit.FPT.XTransNo, TransformedX(SpareInt40))
+                SpareValue8 = FitRoutines.BackTransformY(Fit.FPT.XTransNo, TransformedX(RowNo))
                 ' The bias correction is applied only when _rowCount is not zero, both to the fit
                 ' and to both limits.
                 If Estimate <> -1.7E+308 Then
@@ -171,7 +171,7 @@ Namespace Reporting
             End If
         End Sub
         Private Sub ComputeFromXValue()
-            Dim XValue As Object = Fit.XVals(SpareInt40)
+            Dim XValue As Object = Fit.XVals(RowNo)
             If XValue <> -1.7E+308 Then
                 ObsLoopIndex = 0
                 TransformedX(0) = CDbl(XValue)

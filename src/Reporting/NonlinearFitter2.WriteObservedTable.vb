@@ -11,7 +11,7 @@ Namespace Reporting
 
             SpareInt13 = 0
             HeadersWritten = 0
-            For SpareInt40 = 1 To Fit.FPT.NumObs
+            For RowNo = 1 To Fit.FPT.NumObs
 
                 ' HeadersWritten acts as a first-row flag, so the title and column headings appear
                 ' once above the rows.
@@ -36,11 +36,11 @@ Namespace Reporting
 
                 ' Slot 0 is never filled; the row uses slots 1 to 7.
                 Dim vntList(10) As Object
-                vntList(1) = SpareInt40.ToString
+                vntList(1) = RowNo.ToString
                 ' Both vectors are indexed by observation number from 1, so each needs at least
                 ' NumObs+1 elements.
-                vntList(2) = ListSamples.FormatNumberValue(RawX(SpareInt40), SpareText2)
-                vntList(3) = ListSamples.FormatNumberValue(RawY(SpareInt40), SpareText1)
+                vntList(2) = ListSamples.FormatNumberValue(RawX(RowNo), SpareText2)
+                vntList(3) = ListSamples.FormatNumberValue(RawY(RowNo), SpareText1)
                 vntList(4) = ListSamples.FormatNumberValue(Estimate, SpareText1)
                 vntList(5) = ListSamples.FormatNumberValue(LowerLimit, SpareText1)
                 vntList(6) = ListSamples.FormatNumberValue(UpperLimit, SpareText1)
@@ -48,7 +48,7 @@ Namespace Reporting
 
                 AutoReportModule.AppendValues(vntList(1), 0, vntList(2), OutputMode, vntList(3), OutputMode, vntList(4), OutputMode, vntList(5), OutputMode, vntList(6), OutputMode, vntList(7), OutputMode, ReportSession, "", 0)
 
-            Next SpareInt40
+            Next RowNo
 
             AutoReportModule.ApplyKeepTogetherLayout(ReportSession, MatrixPrintHelpers.Defaults.Center, False, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
 
@@ -62,7 +62,7 @@ Namespace Reporting
 
             SpareInt13 = 0
             HeadersWritten = 0
-            For SpareInt40 = 1 To Fit.NXVals
+            For RowNo = 1 To Fit.NXVals
 
                 If HeadersWritten = 0 Then
 
@@ -80,16 +80,16 @@ Namespace Reporting
                 ComputeFromXValue()
 
                 Dim vntList(10) As Object
-                vntList(1) = SpareInt40.ToString
+                vntList(1) = RowNo.ToString
                 ' XVals is read from index 1 to NXVals.
-                vntList(2) = ListSamples.FormatNumberValue(Fit.XVals(SpareInt40), SpareText2)
+                vntList(2) = ListSamples.FormatNumberValue(Fit.XVals(RowNo), SpareText2)
                 vntList(3) = ListSamples.FormatNumberValue(Estimate, SpareText1)
                 vntList(4) = ListSamples.FormatNumberValue(LowerLimit, SpareText1)
                 vntList(5) = ListSamples.FormatNumberValue(UpperLimit, SpareText1)
 
                 AutoReportModule.AppendValues(vntList(1), 0, vntList(2), OutputMode, vntList(3), OutputMode, vntList(4), OutputMode, vntList(5), OutputMode, ReportSession, "", 0)
 
-            Next SpareInt40
+            Next RowNo
 
             AutoReportModule.ApplyKeepTogetherLayout(ReportSession, MatrixPrintHelpers.Defaults.Center, False, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
 

@@ -98,7 +98,7 @@ Namespace Reporting
         Private MaxIterations As Integer
         Private ResultText As String
         Private ReportValue As Double
-        Private SpareInt17 As Integer
+        Private XMissing As Integer
         Private ModelSumSquares As Double
         Private FilledRowCount As Integer
         Private PrintStyle As MatrixPrintHelpers.MatPrintType
@@ -130,7 +130,7 @@ Namespace Reporting
         Private ObsValues() As Double
         Private LastObsValue As Double
         Private ObsLoopIndex As Integer
-        Private SpareInt40 As Integer
+        Private RowNo As Integer
         Private ProcStrings() As String
         ''' <summary>
         ''' Eleven slots, indexes 0 to 10, are allocated with the instance. Each starts as its
@@ -149,13 +149,13 @@ Namespace Reporting
         ''' </summary>
         Private SectionItems(1) As Reporting2.SectionListType
         Private ShowSectionReport As Integer
-        Private SpareInt26 As Integer
-        Private SpareInt27 As Integer
+        Private ShowFitPlot As Integer
+        Private ShowTransformedFitPlot As Integer
         Private PrintMode As Integer
-        Private SpareInt28 As Integer
-        Private SpareInt29 As Integer
-        Private SpareInt30 As Integer
-        Private SpareInt31 As Integer
+        Private ShowResidualProbPlot As Integer
+        Private ShowTransformedResidualProbPlot As Integer
+        Private ShowResidualPlot As Integer
+        Private ShowTransformedResidualPlot As Integer
         Private ShowObservedTable As Integer
         Private ShowXValuesTable As Integer
         Private ShowParameterTable As Integer
