@@ -9,14 +9,14 @@ Partial Friend NotInheritable Class StatsReport
       ' Cases whose returned code exceeds this share of the variables are skipped. For example, 20
       ' percent of 10 variables gives a limit of 2.0.
       _countLimit = _percentage * _categoryLimit / 100.0#
-      ReDim _degreesOfFreedom2(_categoryLimit)
-      ReDim _barHeights(_categoryLimit)
-      ReDim _gridWeights(_categoryLimit)
+      ReDim _validCounts(_categoryLimit)
+      ReDim _maxValues(_categoryLimit)
+      ReDim _minValues(_categoryLimit)
       For _caseIndex2 = 1 To _categoryLimit
          ' The maximum starts at the lowest marker and the minimum at the highest, so the first
          ' valid value replaces both.
-         _barHeights(_caseIndex2) = -1.7E+308
-         _gridWeights(_caseIndex2) = 1.7E+308
+         _maxValues(_caseIndex2) = -1.7E+308
+         _minValues(_caseIndex2) = 1.7E+308
       Next
       ReDim _dataValues(_maxVarNo)
       _caseCount = 0
@@ -49,15 +49,15 @@ Partial Friend NotInheritable Class StatsReport
                   ' -1.7E+308 marks a missing value. Only real values go into the sum, count,
                   ' minimum and maximum.
                   If _caseNumber <> -1.7E+308 Then
-                     ' This adds to whatever _lineValues already holds, so it must start at zero.
-                     ' The same holds for _scatterWeights.
-                     _lineValues(_caseIndex2) = _lineValues(_caseIndex2) + _caseNumber
-                     _degreesOfFreedom2(_caseIndex2) = _degreesOfFreedom2(_caseIndex2) + 1
-                     If _caseNumber < _gridWeights(_caseIndex2) Then
-                        _gridWeights(_caseIndex2) = _caseNumber
+                     ' This adds to whatever _means already holds, so it must start at zero.
+                     ' The same holds for _stdDevs.
+                     _means(_caseIndex2) = _means(_caseIndex2) + _caseNumber
+                     _validCounts(_caseIndex2) = _validCounts(_caseIndex2) + 1
+                     If _caseNumber < _minValues(_caseIndex2) Then
+                        _minValues(_caseIndex2) = _caseNumber
                      End If
-                     If _caseNumber > _barHeights(_caseIndex2) Then
-                        _barHeights(_caseIndex2) = _caseNumber
+                     If _caseNumber > _maxValues(_caseIndex2) Then
+                        _maxValues(_caseIndex2) = _caseNumber
                      End If
                   End If
                Next
@@ -70,11 +70,11 @@ Partial Friend NotInheritable Class StatsReport
       For _caseIndex2 = 1 To _categoryLimit
          ' Each variable needs at least _lastIndex valid values. Otherwise the run stops with
          ' message 41.
-         If _degreesOfFreedom2(_caseIndex2) < _lastIndex Then
+         If _validCounts(_caseIndex2) < _lastIndex Then
             _errorText = _messages(41)
             Exit Sub
          End If
-         _lineValues(_caseIndex2) = _lineValues(_caseIndex2) / _degreesOfFreedom2(_caseIndex2)
+         _means(_caseIndex2) = _means(_caseIndex2) / _validCounts(_caseIndex2)
       Next
 
       'sums of squared deviations
@@ -87,8 +87,8 @@ Partial Friend NotInheritable Class StatsReport
          For _caseIndex2 = 1 To _categoryLimit
             _caseNumber = CDbl(_dataValues(_valuesX(_caseIndex2).VarNo))
             If _caseNumber <> -1.7E+308 Then
-               _residual = _caseNumber - _lineValues(_caseIndex2)
-               _scatterWeights(_caseIndex2) = _scatterWeights(_caseIndex2) + _residual * _residual
+               _residual = _caseNumber - _means(_caseIndex2)
+               _stdDevs(_caseIndex2) = _stdDevs(_caseIndex2) + _residual * _residual
             End If
          Next
       Next
@@ -97,7 +97,7 @@ Partial Friend NotInheritable Class StatsReport
       'standard deviations
       _degreesOfFreedom = 0.0#
       For _caseIndex2 = 1 To _categoryLimit
-         _deviation = _scatterWeights(_caseIndex2)
+         _deviation = _stdDevs(_caseIndex2)
          ' A zero spread means the variable is constant and cannot be standardized, so the run
          ' stops and names it. The single-precision test also catches sums too small for Single.
          If CSng(_deviation) = 0 Then
@@ -106,10 +106,10 @@ Partial Friend NotInheritable Class StatsReport
          End If
          ' Divides by n - 1. For example, values 2, 4 and 6 have mean 4 and squared deviations 8,
          ' so 8 / 2 = 4 and the deviation is 2.
-         _deviation /= _degreesOfFreedom2(_caseIndex2) - 1
+         _deviation /= _validCounts(_caseIndex2) - 1
          _deviation = Math.Sqrt(_deviation)
-         _scatterWeights(_caseIndex2) = _deviation
-         _degreesOfFreedom = _degreesOfFreedom + _degreesOfFreedom2(_caseIndex2) - 1
+         _stdDevs(_caseIndex2) = _deviation
+         _degreesOfFreedom = _degreesOfFreedom + _validCounts(_caseIndex2) - 1
       Next
       ReDim _scaledMatrix(_lastIndex, _categoryLimit)
    End Sub

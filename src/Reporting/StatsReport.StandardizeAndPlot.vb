@@ -22,9 +22,9 @@ Partial Friend NotInheritable Class StatsReport
         ReDim _dampingFactor(_lastIndex)
         ReDim _groupSizes2(_lastIndex)
         ReDim _assignedSegment(_lastIndex)
-        ReDim _lineValues(_categoryLimit)
-        ReDim _scatterWeights(_categoryLimit)
-        ReDim _degreesOfFreedom2(_categoryLimit)
+        ReDim _means(_categoryLimit)
+        ReDim _stdDevs(_categoryLimit)
+        ReDim _validCounts(_categoryLimit)
 
         ' Here we set up the workspace for picking the best k cases
         _expectedPoints = CDbl(_lastIndex - _firstIndex + 1) * _predictorCount
@@ -150,9 +150,9 @@ Partial Friend NotInheritable Class StatsReport
 
             _caseSum = CDbl(_dataValues(_valuesX(_tempLimit).VarNo))
             ' -1.7E+308 marks a missing value. It is passed through unscaled so later checks still
-            ' see it. A value of 14 with _lineValues 10 and _scatterWeights 2 standardizes to 2.
+            ' see it. A value of 14 with _means 10 and _stdDevs 2 standardizes to 2.
             If _caseSum <> -1.7E+308 Then
-                _dataRow(_tempLimit) = (_caseSum - _lineValues(_tempLimit)) / _scatterWeights(_tempLimit)
+                _dataRow(_tempLimit) = (_caseSum - _means(_tempLimit)) / _stdDevs(_tempLimit)
             Else
                 _dataRow(_tempLimit) = -1.7E+308
             End If

@@ -76,15 +76,15 @@ Namespace Reporting
         Private _maxSpread As Double
         Private _entryValues As Double()
         Private _maxPoints As Integer
-        Private _barHeights As Double()
+        Private _maxValues As Double()
         Private _barCount As Integer
-        Private _lineValues As Double()
+        Private _means As Double()
         Private _firstIndex As Integer
         Private _percentage As Double
         Private _countLimit As Double
         Private _entryWeights As Double()
         Private _entryLabels As Integer()
-        Private _gridWeights As Double()
+        Private _minValues As Double()
         Private _errorCode As Integer
         Private _gridOffset As Double
         Private _gradient As Double
@@ -92,7 +92,7 @@ Namespace Reporting
         Private _assignedSegment As Integer()
         Private _printWidth As Integer
         Private _printHeight As Integer
-        Private _degreesOfFreedom2 As Integer()
+        Private _validCounts As Integer()
         Private _countMatrix As Integer(,)
         Private _categoryCounts As Integer()
         Private _clusterCount As Integer
@@ -153,7 +153,7 @@ Namespace Reporting
         Private _sumSquaresX As Double()
         Private _sumSquaresY As Double()
         Private _deviation As Double
-        Private _scatterWeights As Double()
+        Private _stdDevs As Double()
         Private _flagShort As Short
         Private _meanMatrix As Double(,)
         Private _expectedPoints As Double
