@@ -36,16 +36,16 @@ Partial Friend NotInheritable Class StatsReport
                 _bestDistances(_currentIndex) = 0
                 _printHeight = 0
 
-                For _caseIndex2 = 1 To _categoryLimit
+                For _currentVar = 1 To _variableCount
                     ' A value of -1.7E+308 is skipped and does not count toward _printHeight.
-                    If _dataRow(_caseIndex2) = -1.7E+308 Then GoTo l765
-                    _groupDistance = (_dataRow(_caseIndex2) - _sumMatrix(_currentIndex, _caseIndex2))
+                    If _dataRow(_currentVar) = -1.7E+308 Then GoTo l765
+                    _groupDistance = (_dataRow(_currentVar) - _sumMatrix(_currentIndex, _currentVar))
                     _bestDistances(_currentIndex) = _bestDistances(_currentIndex) + _groupDistance * _groupDistance
                     _printHeight = _printHeight + 1
 l765:
-                Next _caseIndex2
+                Next _currentVar
                 'scale the sum of squares for each cluster
-                _bestDistances(_currentIndex) = _bestDistances(_currentIndex) / _printHeight * _categoryLimit
+                _bestDistances(_currentIndex) = _bestDistances(_currentIndex) / _printHeight * _variableCount
             Next _currentIndex
 
             'if the sum of squares in the first cluster is greater than that
@@ -65,20 +65,20 @@ l765:
                 _pairDifference = 0
                 _printHeight = 0
 
-                For _caseIndex2 = 1 To _categoryLimit
-                    If _dataRow(_caseIndex2) = -1.7E+308 Then GoTo l770
-                    _candidateSum = (_dataRow(_caseIndex2) - _sumMatrix(_groupIndex, _caseIndex2))
+                For _currentVar = 1 To _variableCount
+                    If _dataRow(_currentVar) = -1.7E+308 Then GoTo l770
+                    _candidateSum = (_dataRow(_currentVar) - _sumMatrix(_groupIndex, _currentVar))
                     _printHeight = _printHeight + 1
                     _pairDifference = _pairDifference + _candidateSum * _candidateSum
                     ' Stop early once this partial sum reaches the second-best distance. The
-                    ' scaling factor _categoryLimit / _printHeight is at least 1, so the scaled
+                    ' scaling factor _variableCount / _printHeight is at least 1, so the scaled
                     ' value still fails the test below.
                     If _pairDifference >= _bestDistances(2) Then Exit For
 l770:
-                Next _caseIndex2
+                Next _currentVar
 
                 'scale the sum of squares for this cluster
-                _pairDifference = _pairDifference / _printHeight * _categoryLimit
+                _pairDifference = _pairDifference / _printHeight * _variableCount
 
                 'if the sum of squares of this cluster is smaller than that of the
                 'best clusters then interchange them
@@ -100,10 +100,10 @@ l790:
         Next _caseIndex
 
         ReDim _groupSizes2(_clusterCount)
-        ReDim _countMatrix(_clusterCount, _categoryLimit)
+        ReDim _countMatrix(_clusterCount, _variableCount)
         ' Must come after the seeding pass, which still read the old centres. ReDim without
         ' Preserve zeroes the sums so they restart from the assignments.
-        ReDim _sumMatrix(_lastIndex, _categoryLimit)
+        ReDim _sumMatrix(_lastIndex, _variableCount)
         For _caseIndex = 1 To _caseCount
 
             'show progress
@@ -117,12 +117,12 @@ l790:
             StandardizeValues()
             _groupIndex = _caseRecords(_caseIndex).StartIndex
             _groupSizes2(_groupIndex) = _groupSizes2(_groupIndex) + 1
-            For _caseIndex2 = 1 To _categoryLimit
-                If _dataRow(_caseIndex2) <> -1.7E+308 Then
-                    _sumMatrix(_groupIndex, _caseIndex2) = _sumMatrix(_groupIndex, _caseIndex2) + _dataRow(_caseIndex2)
-                    _countMatrix(_groupIndex, _caseIndex2) = _countMatrix(_groupIndex, _caseIndex2) + 1
+            For _currentVar = 1 To _variableCount
+                If _dataRow(_currentVar) <> -1.7E+308 Then
+                    _sumMatrix(_groupIndex, _currentVar) = _sumMatrix(_groupIndex, _currentVar) + _dataRow(_currentVar)
+                    _countMatrix(_groupIndex, _currentVar) = _countMatrix(_groupIndex, _currentVar) + 1
                 End If
-            Next _caseIndex2
+            Next _currentVar
         Next _caseIndex
 
         'check to be sure of having sufficient initial set of individual seeds
@@ -130,15 +130,15 @@ l790:
         ' Every group needs at least one present value for every variable. Otherwise the mean
         ' below would divide by a zero count.
         For _groupIndex = 1 To _clusterCount
-            For _caseIndex2 = 1 To _categoryLimit
-                If _countMatrix(_groupIndex, _caseIndex2) = 0 Then  'too few seeds; stop
+            For _currentVar = 1 To _variableCount
+                If _countMatrix(_groupIndex, _currentVar) = 0 Then  'too few seeds; stop
                     ' Setting both loop variables to their limits makes both loops end after this
                     ' step.
-                    _caseIndex2 = _categoryLimit
+                    _currentVar = _variableCount
                     _groupIndex = _clusterCount
                     _solveStatus = 5
                 End If
-            Next _caseIndex2
+            Next _currentVar
         Next _groupIndex
         If _solveStatus = 5 Then Exit Sub
         ' Stays 0 unless the passes run out, which sets 2.
@@ -147,11 +147,11 @@ l790:
         'calculate the initial cluster means
         For _groupIndex = 1 To _clusterCount
             _groupCountValue = _groupSizes2(_groupIndex)
-            For _caseIndex2 = 1 To _categoryLimit
+            For _currentVar = 1 To _variableCount
                 ' Divides by the per-variable count, not the group size, so missing values do not
                 ' dilute the mean. With 3 members and one missing value, the divisor is 2.
-                _sumMatrix(_groupIndex, _caseIndex2) = _sumMatrix(_groupIndex, _caseIndex2) / _countMatrix(_groupIndex, _caseIndex2)
-            Next _caseIndex2
+                _sumMatrix(_groupIndex, _currentVar) = _sumMatrix(_groupIndex, _currentVar) / _countMatrix(_groupIndex, _currentVar)
+            Next _currentVar
 
             ' n / (n + 1). For example, 4 members give 0.8.
             _dampingFactor(_groupIndex) = _groupCountValue / (_groupCountValue + 1.0)
@@ -191,8 +191,8 @@ l790:
         _withinSum = 0.0
         _averageValue = 0.0
         ' Zeroed again so the final centres come only from the final assignments.
-        ReDim _sumMatrix(_lastIndex, _categoryLimit)
-        ReDim _countMatrix(_clusterCount, _categoryLimit)
+        ReDim _sumMatrix(_lastIndex, _variableCount)
+        ReDim _countMatrix(_clusterCount, _variableCount)
 
         For _caseIndex = 1 To _caseCount
 
@@ -207,22 +207,22 @@ l790:
             StandardizeValues()
             _rowGroup = _caseRecords(_caseIndex).StartIndex
 
-            For _caseIndex2 = 1 To _categoryLimit
-                If _dataRow(_caseIndex2) <> -1.7E+308 Then
-                    _sumMatrix(_rowGroup, _caseIndex2) = _sumMatrix(_rowGroup, _caseIndex2) + _dataRow(_caseIndex2)
-                    _countMatrix(_rowGroup, _caseIndex2) = _countMatrix(_rowGroup, _caseIndex2) + 1
+            For _currentVar = 1 To _variableCount
+                If _dataRow(_currentVar) <> -1.7E+308 Then
+                    _sumMatrix(_rowGroup, _currentVar) = _sumMatrix(_rowGroup, _currentVar) + _dataRow(_currentVar)
+                    _countMatrix(_rowGroup, _currentVar) = _countMatrix(_rowGroup, _currentVar) + 1
                 End If
-            Next _caseIndex2
+            Next _currentVar
         Next _caseIndex
 
         'calculate cluster means
         ChartHelpers.PollForCancel()
-        For _caseIndex2 = 1 To _categoryLimit
+        For _currentVar = 1 To _variableCount
             For _groupIndex = 1 To _clusterCount
                 ' A group with no present values for a variable keeps 0 as that centre value.
-                If _countMatrix(_groupIndex, _caseIndex2) > 0 Then _sumMatrix(_groupIndex, _caseIndex2) = _sumMatrix(_groupIndex, _caseIndex2) / _countMatrix(_groupIndex, _caseIndex2)
+                If _countMatrix(_groupIndex, _currentVar) > 0 Then _sumMatrix(_groupIndex, _currentVar) = _sumMatrix(_groupIndex, _currentVar) / _countMatrix(_groupIndex, _currentVar)
             Next _groupIndex
-        Next _caseIndex2
+        Next _currentVar
 
         'calculate pooled variance
         _maxSpread = 0.0
@@ -242,9 +242,9 @@ l790:
             For _varIndex = 1 To _currentModel
                 _clusterStdDev = 0
                 _printWidth = 0
-                For _caseIndex2 = 1 To _categoryLimit
-                    If _dataRow(_caseIndex2) = -1.7E+308 Then GoTo l1125
-                    _groupDistance = (_dataRow(_caseIndex2) - _sumMatrix(_varIndex, _caseIndex2))
+                For _currentVar = 1 To _variableCount
+                    If _dataRow(_currentVar) = -1.7E+308 Then GoTo l1125
+                    _groupDistance = (_dataRow(_currentVar) - _sumMatrix(_varIndex, _currentVar))
                     _groupDistance = _groupDistance * _groupDistance
                     ' Only the distance to the case's own group adds to the pooled sum.
                     ' _averageValue counts those present values.
@@ -255,16 +255,16 @@ l790:
                     _clusterStdDev = _clusterStdDev + _groupDistance
                     _printWidth = _printWidth + 1
 l1125:
-                Next _caseIndex2
+                Next _currentVar
                 If _printWidth > 0 Then
-                    _clusterStdDev = Math.Sqrt(_clusterStdDev / _printWidth * _categoryLimit)
+                    _clusterStdDev = Math.Sqrt(_clusterStdDev / _printWidth * _variableCount)
                     If _maxSpread < _clusterStdDev Then _maxSpread = _clusterStdDev
                 End If
             Next _varIndex
         Next _caseIndex
         ' Mean squared deviation per present value, scaled to all cases times all variables. For
         ' example, 50 over 25 values with 10 cases and 3 variables gives 50 / 25 * 30 = 60.
-        _withinSum = _withinSum / _averageValue * _caseCount * _categoryLimit
+        _withinSum = _withinSum / _averageValue * _caseCount * _variableCount
     End Sub
 
 End Class

@@ -23,16 +23,16 @@ Partial Friend NotInheritable Class StatsReport
 						'compute error sum of squares for present location of column
 						_groupDistance = 0.0R
 						_printHeight = 0
-						For _caseIndex2 = 1 To _categoryLimit 'loop over points for error sum of squares
-							If _dataRow(_caseIndex2) <> -1.7E+308 Then
+						For _currentVar = 1 To _variableCount 'loop over points for error sum of squares
+							If _dataRow(_currentVar) <> -1.7E+308 Then
 								_printHeight = _printHeight + 1
-								_pairDifference = _dataRow(_caseIndex2) - _sumMatrix(_firstGroup, _caseIndex2)
+								_pairDifference = _dataRow(_currentVar) - _sumMatrix(_firstGroup, _currentVar)
 								_groupDistance = _groupDistance + _pairDifference * _pairDifference
 							End If
 						Next
 						' Missing values (-1.7E+308) are skipped, and the sum is rescaled to all
 						' variables. For example, 3 of 4 present with a sum of 6 gives 6/3*4 = 8.
-						_groupDistance = _groupDistance / _printHeight * _categoryLimit
+						_groupDistance = _groupDistance / _printHeight * _variableCount
 						_caseRecords(_caseIndex).Criterion = _groupDistance * _weightRatio(_firstGroup)
 					End If
 					If _recordCount < _assignedSegment(_firstGroup) _
@@ -41,16 +41,16 @@ Partial Friend NotInheritable Class StatsReport
 						_thresholdValue = _caseRecords(_caseIndex).Criterion / _dampingFactor(_secondGroup)
 						_candidateDistance = 0.0R
 						_printHeight = 0
-						For _caseIndex2 = 1 To _categoryLimit
-							If _dataRow(_caseIndex2) <> -1.7E+308 Then
-								_groupSumSquares = _dataRow(_caseIndex2) - _sumMatrix(_secondGroup, _caseIndex2)
+						For _currentVar = 1 To _variableCount
+							If _dataRow(_currentVar) <> -1.7E+308 Then
+								_groupSumSquares = _dataRow(_currentVar) - _sumMatrix(_secondGroup, _currentVar)
 								_candidateDistance = _candidateDistance + _groupSumSquares * _groupSumSquares
 								_printHeight = _printHeight + 1
 								' The scan stops once the partial sum already reaches the limit.
 								If _candidateDistance >= _thresholdValue Then Exit For
 							End If
 						Next
-						_candidateDistance = _candidateDistance / _printHeight * _categoryLimit
+						_candidateDistance = _candidateDistance / _printHeight * _variableCount
 						If _candidateDistance < _thresholdValue Then
 							_stepCount = 0
 							_iterationCount = 0
@@ -63,10 +63,10 @@ Partial Friend NotInheritable Class StatsReport
 							_leftCountMinusOne = _leftCount - 1.0R
 							_mergeCountRight = _groupSizes2(_secondGroup)
 							_rightCountPlusOne = _mergeCountRight + 1.0R
-							For _caseIndex2 = 1 To _categoryLimit
-								If _dataRow(_caseIndex2) <> -1.7E+308 Then
-									_sumMatrix(_firstGroup, _caseIndex2) = (_sumMatrix(_firstGroup, _caseIndex2) * _leftCount - _dataRow(_caseIndex2)) / _leftCountMinusOne
-									_sumMatrix(_secondGroup, _caseIndex2) = (_sumMatrix(_secondGroup, _caseIndex2) * _mergeCountRight + _dataRow(_caseIndex2)) / _rightCountPlusOne
+							For _currentVar = 1 To _variableCount
+								If _dataRow(_currentVar) <> -1.7E+308 Then
+									_sumMatrix(_firstGroup, _currentVar) = (_sumMatrix(_firstGroup, _currentVar) * _leftCount - _dataRow(_currentVar)) / _leftCountMinusOne
+									_sumMatrix(_secondGroup, _currentVar) = (_sumMatrix(_secondGroup, _currentVar) * _mergeCountRight + _dataRow(_currentVar)) / _rightCountPlusOne
 								End If
 							Next
 							_groupSizes2(_firstGroup) = _groupSizes2(_firstGroup) - 1
@@ -118,26 +118,26 @@ Partial Friend NotInheritable Class StatsReport
 					'compute error sum of squares for present location of column
 					_groupSumSquares = 0.0R
 					_printHeight = 0
-					For _caseIndex2 = 1 To _categoryLimit 'loop over points for error sum of squares
-						If _dataRow(_caseIndex2) <> -1.7E+308 Then
-							_caseDifference = _dataRow(_caseIndex2) - _sumMatrix(_firstGroup, _caseIndex2)
+					For _currentVar = 1 To _variableCount 'loop over points for error sum of squares
+						If _dataRow(_currentVar) <> -1.7E+308 Then
+							_caseDifference = _dataRow(_currentVar) - _sumMatrix(_firstGroup, _currentVar)
 							_groupSumSquares = _groupSumSquares + _caseDifference * _caseDifference
 							_printHeight = _printHeight + 1
 						End If
 					Next
-					_caseRecords(_caseIndex).Criterion = _groupSumSquares * _weightRatio(_firstGroup) / _printHeight * _categoryLimit
+					_caseRecords(_caseIndex).Criterion = _groupSumSquares * _weightRatio(_firstGroup) / _printHeight * _variableCount
 				End If
 				'get an upper bound on error sum of squares using the updating formulas
 				_groupDistance = 0.0R
 				_printHeight = 0
-				For _caseIndex2 = 1 To _categoryLimit
-					If _dataRow(_caseIndex2) <> -1.7E+308 Then
-						_pairDifference = _dataRow(_caseIndex2) - _sumMatrix(_secondGroup, _caseIndex2)
+				For _currentVar = 1 To _variableCount
+					If _dataRow(_currentVar) <> -1.7E+308 Then
+						_pairDifference = _dataRow(_currentVar) - _sumMatrix(_secondGroup, _currentVar)
 						_groupDistance = _groupDistance + _pairDifference * _pairDifference
 						_printHeight = _printHeight + 1
 					End If
 				Next
-				_thresholdValue = _groupDistance * _dampingFactor(_secondGroup) / _printHeight * _categoryLimit
+				_thresholdValue = _groupDistance * _dampingFactor(_secondGroup) / _printHeight * _variableCount
 				For _groupIndex = 1 To _clusterCount
 					' A group is tried only if it or the case's own group changed within the last
 					' _caseCount cases.
@@ -146,15 +146,15 @@ Partial Friend NotInheritable Class StatsReport
 							_thresholdLimit = _thresholdValue / _dampingFactor(_groupIndex)
 							_candidateSum = 0.0R
 							_printHeight = 0
-							For _caseIndex2 = 1 To _categoryLimit
-								If _dataRow(_caseIndex2) <> -1.7E+308 Then
-									_candidateDistance = _dataRow(_caseIndex2) - _sumMatrix(_groupIndex, _caseIndex2)
+							For _currentVar = 1 To _variableCount
+								If _dataRow(_currentVar) <> -1.7E+308 Then
+									_candidateDistance = _dataRow(_currentVar) - _sumMatrix(_groupIndex, _currentVar)
 									_candidateSum = _candidateSum + _candidateDistance * _candidateDistance
 									_printHeight = _printHeight + 1
 									If _candidateSum >= _thresholdLimit Then Exit For
 								End If
 							Next
-							_candidateSum = _candidateSum / _printHeight * _categoryLimit
+							_candidateSum = _candidateSum / _printHeight * _variableCount
 							If _candidateSum < _thresholdLimit Then
 								_thresholdValue = _candidateSum * _dampingFactor(_groupIndex)
 								_secondGroup = _groupIndex
@@ -191,12 +191,12 @@ Partial Friend NotInheritable Class StatsReport
 		_leftCountMinusOne = _leftCount - 1.0R
 		_mergeCountRight = _groupSizes2(_secondGroup)
 		_rightCountPlusOne = _mergeCountRight + 1.0R
-		For _caseIndex2 = 1 To _categoryLimit
-			If _dataRow(_caseIndex2) <> -1.7E+308 Then
+		For _currentVar = 1 To _variableCount
+			If _dataRow(_currentVar) <> -1.7E+308 Then
 				' The mean is updated in place. With mean 4 over 3 cases, removing 1 gives
 				' (12-1)/2 = 5.5. Adding 1 to a group of 3 with mean 4 gives (12+1)/4 = 3.25.
-				_sumMatrix(_firstGroup, _caseIndex2) = (_sumMatrix(_firstGroup, _caseIndex2) * _leftCount - _dataRow(_caseIndex2)) / _leftCountMinusOne
-				_sumMatrix(_secondGroup, _caseIndex2) = (_sumMatrix(_secondGroup, _caseIndex2) * _mergeCountRight + _dataRow(_caseIndex2)) / _rightCountPlusOne
+				_sumMatrix(_firstGroup, _currentVar) = (_sumMatrix(_firstGroup, _currentVar) * _leftCount - _dataRow(_currentVar)) / _leftCountMinusOne
+				_sumMatrix(_secondGroup, _currentVar) = (_sumMatrix(_secondGroup, _currentVar) * _mergeCountRight + _dataRow(_currentVar)) / _rightCountPlusOne
 			End If
 		Next
 		_groupSizes2(_firstGroup) = _groupSizes2(_firstGroup) - 1

@@ -8,15 +8,15 @@ Partial Friend NotInheritable Class StatsReport
       StyleMapper.AppendLine(_reportForm.RichTextBox_Notes, _messages(34))
       ' Cases whose returned code exceeds this share of the variables are skipped. For example, 20
       ' percent of 10 variables gives a limit of 2.0.
-      _countLimit = _percentage * _categoryLimit / 100.0#
-      ReDim _validCounts(_categoryLimit)
-      ReDim _maxValues(_categoryLimit)
-      ReDim _minValues(_categoryLimit)
-      For _caseIndex2 = 1 To _categoryLimit
+      _countLimit = _percentage * _variableCount / 100.0#
+      ReDim _validCounts(_variableCount)
+      ReDim _maxValues(_variableCount)
+      ReDim _minValues(_variableCount)
+      For _currentVar = 1 To _variableCount
          ' The maximum starts at the lowest marker and the minimum at the highest, so the first
          ' valid value replaces both.
-         _maxValues(_caseIndex2) = -1.7E+308
-         _minValues(_caseIndex2) = 1.7E+308
+         _maxValues(_currentVar) = -1.7E+308
+         _minValues(_currentVar) = 1.7E+308
       Next
       ReDim _dataValues(_maxVarNo)
       _caseCount = 0
@@ -44,20 +44,20 @@ Partial Friend NotInheritable Class StatsReport
                Else
                   _caseRecords(_caseCount).Caption = Format(_caseIndex, "")
                End If
-               For _caseIndex2 = 1 To _categoryLimit
-                  _caseNumber = CDbl(_dataValues(_valuesX(_caseIndex2).VarNo))
+               For _currentVar = 1 To _variableCount
+                  _caseNumber = CDbl(_dataValues(_valuesX(_currentVar).VarNo))
                   ' -1.7E+308 marks a missing value. Only real values go into the sum, count,
                   ' minimum and maximum.
                   If _caseNumber <> -1.7E+308 Then
                      ' This adds to whatever _means already holds, so it must start at zero.
                      ' The same holds for _stdDevs.
-                     _means(_caseIndex2) = _means(_caseIndex2) + _caseNumber
-                     _validCounts(_caseIndex2) = _validCounts(_caseIndex2) + 1
-                     If _caseNumber < _minValues(_caseIndex2) Then
-                        _minValues(_caseIndex2) = _caseNumber
+                     _means(_currentVar) = _means(_currentVar) + _caseNumber
+                     _validCounts(_currentVar) = _validCounts(_currentVar) + 1
+                     If _caseNumber < _minValues(_currentVar) Then
+                        _minValues(_currentVar) = _caseNumber
                      End If
-                     If _caseNumber > _maxValues(_caseIndex2) Then
-                        _maxValues(_caseIndex2) = _caseNumber
+                     If _caseNumber > _maxValues(_currentVar) Then
+                        _maxValues(_currentVar) = _caseNumber
                      End If
                   End If
                Next
@@ -67,14 +67,14 @@ Partial Friend NotInheritable Class StatsReport
       ChartHelpers.PollForCancel()
 
       'means
-      For _caseIndex2 = 1 To _categoryLimit
+      For _currentVar = 1 To _variableCount
          ' Each variable needs at least _lastIndex valid values. Otherwise the run stops with
          ' message 41.
-         If _validCounts(_caseIndex2) < _lastIndex Then
+         If _validCounts(_currentVar) < _lastIndex Then
             _errorText = _messages(41)
             Exit Sub
          End If
-         _means(_caseIndex2) = _means(_caseIndex2) / _validCounts(_caseIndex2)
+         _means(_currentVar) = _means(_currentVar) / _validCounts(_currentVar)
       Next
 
       'sums of squared deviations
@@ -83,12 +83,12 @@ Partial Friend NotInheritable Class StatsReport
             ChartHelpers.PollForCancel()
             StyleMapper.AppendLine(_reportForm.RichTextBox_Notes, StringTable.ReadString(570508) & _caseIndex & StringTable.ReadString(1157407) & _totalPages & StringTable.ReadString(1157418) & _clusterCount)
          End If
-         ProcDataHelpers.LoadRowValuesOrBlank(_caseRecords(_caseIndex).Offset, _categoryLimit, _valuesX, _dataValues, _errorCode)
-         For _caseIndex2 = 1 To _categoryLimit
-            _caseNumber = CDbl(_dataValues(_valuesX(_caseIndex2).VarNo))
+         ProcDataHelpers.LoadRowValuesOrBlank(_caseRecords(_caseIndex).Offset, _variableCount, _valuesX, _dataValues, _errorCode)
+         For _currentVar = 1 To _variableCount
+            _caseNumber = CDbl(_dataValues(_valuesX(_currentVar).VarNo))
             If _caseNumber <> -1.7E+308 Then
-               _residual = _caseNumber - _means(_caseIndex2)
-               _stdDevs(_caseIndex2) = _stdDevs(_caseIndex2) + _residual * _residual
+               _residual = _caseNumber - _means(_currentVar)
+               _stdDevs(_currentVar) = _stdDevs(_currentVar) + _residual * _residual
             End If
          Next
       Next
@@ -96,22 +96,22 @@ Partial Friend NotInheritable Class StatsReport
 
       'standard deviations
       _degreesOfFreedom = 0.0#
-      For _caseIndex2 = 1 To _categoryLimit
-         _deviation = _stdDevs(_caseIndex2)
+      For _currentVar = 1 To _variableCount
+         _deviation = _stdDevs(_currentVar)
          ' A zero spread means the variable is constant and cannot be standardized, so the run
          ' stops and names it. The single-precision test also catches sums too small for Single.
          If CSng(_deviation) = 0 Then
-            _errorText = _messages(42) & StringTable.ReadString(50523) & _variableLabels(_valuesX(_caseIndex2).VarNo) & StringTable.ReadString(50523) & _messages(43)
+            _errorText = _messages(42) & StringTable.ReadString(50523) & _variableLabels(_valuesX(_currentVar).VarNo) & StringTable.ReadString(50523) & _messages(43)
             Exit Sub
          End If
          ' Divides by n - 1. For example, values 2, 4 and 6 have mean 4 and squared deviations 8,
          ' so 8 / 2 = 4 and the deviation is 2.
-         _deviation /= _validCounts(_caseIndex2) - 1
+         _deviation /= _validCounts(_currentVar) - 1
          _deviation = Math.Sqrt(_deviation)
-         _stdDevs(_caseIndex2) = _deviation
-         _degreesOfFreedom = _degreesOfFreedom + _validCounts(_caseIndex2) - 1
+         _stdDevs(_currentVar) = _deviation
+         _degreesOfFreedom = _degreesOfFreedom + _validCounts(_currentVar) - 1
       Next
-      ReDim _scaledMatrix(_lastIndex, _categoryLimit)
+      ReDim _scaledMatrix(_lastIndex, _variableCount)
    End Sub
 
 
@@ -130,8 +130,8 @@ Partial Friend NotInheritable Class StatsReport
          End If
          StandardizeValues()
          _totalSum = 0.0#
-         For _caseIndex2 = 1 To _categoryLimit
-            _chiSquare = _dataRow(_caseIndex2)
+         For _currentVar = 1 To _variableCount
+            _chiSquare = _dataRow(_currentVar)
             ' One missing value marks the whole distance as missing.
             If _chiSquare = -1.7E+308 Then
                _totalSum = -1.7E+308
@@ -181,8 +181,8 @@ Partial Friend NotInheritable Class StatsReport
          End If
          _caseIndex = sortOrder(_tempCounter)
          StandardizeValues()
-         For _caseIndex2 = 1 To _categoryLimit
-            _sumMatrix(_groupIndex, _caseIndex2) = _dataRow(_caseIndex2)
+         For _currentVar = 1 To _variableCount
+            _sumMatrix(_groupIndex, _currentVar) = _dataRow(_currentVar)
          Next
       Next
    End Sub

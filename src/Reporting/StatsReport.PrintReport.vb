@@ -60,7 +60,7 @@ Partial Friend NotInheritable Class StatsReport
 
     ''' <summary>
     ''' Prints one F-test row per variable 1.._categoryLimit. The title and two header rows are
-    ''' written only before the first row, so they are skipped when _categoryLimit &lt; 1.
+    ''' written only before the first row, so they are skipped when _variableCount &lt; 1.
     ''' </summary>
     Private Sub PrintReport()
         Dim TempNotes As System.Windows.Forms.RichTextBox
@@ -71,7 +71,7 @@ Partial Friend NotInheritable Class StatsReport
         ComputeSummaryTotals()
         ' _columnOffset is a class field, not a local, so its last value stays visible to other
         ' members after the loop.
-        For _columnOffset = 1 To _categoryLimit
+        For _columnOffset = 1 To _variableCount
             If _iterationCount2 = 0 Then
                 ChartHelpers.PollForCancel()
                 AutoReportModule.SetReportTitleOnly(_messages(22), 0, _heOutput)

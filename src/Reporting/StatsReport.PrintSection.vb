@@ -18,28 +18,28 @@ Namespace Reporting
                     _currentModel = _baseRowCount
                     _matPrintMode.SectionTitle = _messages(10)
                     ' There is one row per category plus a final row for the group counts.
-                    _tableRowCount = _categoryLimit + 1
+                    _tableRowCount = _variableCount + 1
                     _tableColumnCount = _currentModel
                 Case 2
                     ComputeSummaryTotals()
                     ' Each cell becomes Sqrt(value / (count - 1)); for example, 8 with a count of
                     ' 5 gives Sqrt(2), about 1.414. This loop runs over _currentModel before it is
                     ' reset to _baseRowCount below.
-                    For _caseIndex2 = 1 To _categoryLimit
+                    For _currentVar = 1 To _variableCount
                         For _groupIndex = 1 To _currentModel
-                            If _countMatrix(_groupIndex, _caseIndex2) > 1 Then
-                                _crossMatrix(_groupIndex, _caseIndex2) = Math.Sqrt(_crossMatrix(_groupIndex, _caseIndex2) / (_countMatrix(_groupIndex, _caseIndex2) - 1))
+                            If _countMatrix(_groupIndex, _currentVar) > 1 Then
+                                _crossMatrix(_groupIndex, _currentVar) = Math.Sqrt(_crossMatrix(_groupIndex, _currentVar) / (_countMatrix(_groupIndex, _currentVar) - 1))
                             Else
                                 ' A count of 1 would divide by zero, and a count of 0 would take
                                 ' the root of a negative value, so these cells are 0.
-                                _crossMatrix(_groupIndex, _caseIndex2) = 0
+                                _crossMatrix(_groupIndex, _currentVar) = 0
                             End If
                         Next
                     Next
                     ChartHelpers.PollForCancel()
                     _currentModel = _baseRowCount
                     _matPrintMode.SectionTitle = _messages(14)
-                    _tableRowCount = _categoryLimit + 1
+                    _tableRowCount = _variableCount + 1
                     _tableColumnCount = _currentModel
                 Case 3
                     SaveMatrix()

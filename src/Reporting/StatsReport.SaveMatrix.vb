@@ -6,7 +6,7 @@ Partial Friend NotInheritable Class StatsReport
 
 	''' <summary>
 	''' Copies each case's EndIndex into StartIndex, then snapshots _scaledMatrix into _sumMatrix so
-	''' StoreEntry can restore both. Only rows 1 to _currentModel and columns 1 to _categoryLimit
+	''' StoreEntry can restore both. Only rows 1 to _currentModel and columns 1 to _variableCount
 	''' are copied.
 	''' </summary>
 	Private Sub SaveMatrix()
@@ -22,13 +22,13 @@ Partial Friend NotInheritable Class StatsReport
 			_caseRecords(_caseIndex).StartIndex = _caseRecords(_caseIndex).EndIndex
 		Next _caseIndex
 		Call ChartHelpers.PollForCancel()
-		ReDim _sumMatrix(_currentModel, _categoryLimit)
+		ReDim _sumMatrix(_currentModel, _variableCount)
 
-		For _caseIndex2 = 1 To _categoryLimit
+		For _currentVar = 1 To _variableCount
 			For _tempIndex = 1 To _currentModel
-				_sumMatrix(_tempIndex, _caseIndex2) = _scaledMatrix(_tempIndex, _caseIndex2)
+				_sumMatrix(_tempIndex, _currentVar) = _scaledMatrix(_tempIndex, _currentVar)
 			Next _tempIndex
-		Next _caseIndex2
+		Next _currentVar
 		Call ChartHelpers.PollForCancel()
 	End Sub
 
@@ -51,37 +51,37 @@ Partial Friend NotInheritable Class StatsReport
 		Next _caseIndex
 
 		' ReDim zeroes every accumulator, so repeated calls start fresh.
-		ReDim _countMatrix(_currentModel, _categoryLimit), _meanMatrix(_currentModel, _categoryLimit), _crossMatrix(_currentModel, _categoryLimit)
+		ReDim _countMatrix(_currentModel, _variableCount), _meanMatrix(_currentModel, _variableCount), _crossMatrix(_currentModel, _variableCount)
 		For _caseIndex = 1 To _caseCount
 			If _caseIndex Mod 1000 = 0 Then
 				Call ChartHelpers.PollForCancel()
 				StyleMapper.AppendLine(_reportForm.RichTextBox_Notes, StringTable.ReadString(570508) & _caseIndex)
 			End If
 			_groupIndex = _caseRecords(_caseIndex).StartIndex
-			Call ProcDataHelpers.LoadRowValuesOrBlank(_caseRecords(_caseIndex).Offset, _categoryLimit, _valuesX, _dataValues, _errorCode)
-			For _caseIndex2 = 1 To _categoryLimit
-				_caseValue = CDbl(_dataValues(_valuesX(_caseIndex2).VarNo))
+			Call ProcDataHelpers.LoadRowValuesOrBlank(_caseRecords(_caseIndex).Offset, _variableCount, _valuesX, _dataValues, _errorCode)
+			For _currentVar = 1 To _variableCount
+				_caseValue = CDbl(_dataValues(_valuesX(_currentVar).VarNo))
 				' Values equal to -1.7E+308 are left out of every count and sum.
 				If (_caseValue <> -1.7E+308) Then
-					_countMatrix(_groupIndex, _caseIndex2) = _countMatrix(_groupIndex, _caseIndex2) + 1
-					_countMatrix(0, _caseIndex2) = _countMatrix(0, _caseIndex2) + 1
+					_countMatrix(_groupIndex, _currentVar) = _countMatrix(_groupIndex, _currentVar) + 1
+					_countMatrix(0, _currentVar) = _countMatrix(0, _currentVar) + 1
 					' Summation for computing the mean
-					_meanMatrix(_groupIndex, _caseIndex2) = _meanMatrix(_groupIndex, _caseIndex2) + _caseValue
-					_meanMatrix(0, _caseIndex2) = _meanMatrix(0, _caseIndex2) + _caseValue
+					_meanMatrix(_groupIndex, _currentVar) = _meanMatrix(_groupIndex, _currentVar) + _caseValue
+					_meanMatrix(0, _currentVar) = _meanMatrix(0, _currentVar) + _caseValue
 				End If
-			Next _caseIndex2
+			Next _currentVar
 		Next _caseIndex
 
-		For _caseIndex2 = 1 To _categoryLimit
+		For _currentVar = 1 To _variableCount
 			For _groupIndex = 0 To _currentModel
 				' A group with no values for a variable keeps mean 0 rather than dividing by zero.
-				If (_countMatrix(_groupIndex, _caseIndex2) > 0) Then
-					_meanMatrix(_groupIndex, _caseIndex2) = _meanMatrix(_groupIndex, _caseIndex2) / _countMatrix(_groupIndex, _caseIndex2)
+				If (_countMatrix(_groupIndex, _currentVar) > 0) Then
+					_meanMatrix(_groupIndex, _currentVar) = _meanMatrix(_groupIndex, _currentVar) / _countMatrix(_groupIndex, _currentVar)
 				End If
 			Next _groupIndex
-		Next _caseIndex2
+		Next _currentVar
 
-		ReDim _sumSquaresX(_categoryLimit), _sumSquaresY(_categoryLimit)
+		ReDim _sumSquaresX(_variableCount), _sumSquaresY(_variableCount)
 		' This pass needs the finished means. Example: group values 2 and 4 give mean 3 and within
 		' sum 1+1=2; with overall mean 5 they add 9+1=10 to the total.
 		For _caseIndex = 1 To _caseCount
@@ -90,17 +90,17 @@ Partial Friend NotInheritable Class StatsReport
 				StyleMapper.AppendLine(_reportForm.RichTextBox_Notes, StringTable.ReadString(570508) & _caseIndex)
 			End If
 			_groupIndex = _caseRecords(_caseIndex).StartIndex
-			Call ProcDataHelpers.LoadRowValuesOrBlank(_caseRecords(_caseIndex).Offset, _categoryLimit, _valuesX, _dataValues, _errorCode)
-			For _caseIndex2 = 1 To _categoryLimit
-				_caseValue = CDbl(_dataValues(_valuesX(_caseIndex2).VarNo))
+			Call ProcDataHelpers.LoadRowValuesOrBlank(_caseRecords(_caseIndex).Offset, _variableCount, _valuesX, _dataValues, _errorCode)
+			For _currentVar = 1 To _variableCount
+				_caseValue = CDbl(_dataValues(_valuesX(_currentVar).VarNo))
 				If (_caseValue <> -1.7E+308) Then
-					_deviationX = _caseValue - _meanMatrix(_groupIndex, _caseIndex2)
-					_deviationY = _caseValue - _meanMatrix(0, _caseIndex2)
-					_sumSquaresX(_caseIndex2) = _sumSquaresX(_caseIndex2) + _deviationX * _deviationX
-					_sumSquaresY(_caseIndex2) = _sumSquaresY(_caseIndex2) + _deviationY * _deviationY
-					_crossMatrix(_groupIndex, _caseIndex2) = _crossMatrix(_groupIndex, _caseIndex2) + _deviationX * _deviationX
+					_deviationX = _caseValue - _meanMatrix(_groupIndex, _currentVar)
+					_deviationY = _caseValue - _meanMatrix(0, _currentVar)
+					_sumSquaresX(_currentVar) = _sumSquaresX(_currentVar) + _deviationX * _deviationX
+					_sumSquaresY(_currentVar) = _sumSquaresY(_currentVar) + _deviationY * _deviationY
+					_crossMatrix(_groupIndex, _currentVar) = _crossMatrix(_groupIndex, _currentVar) + _deviationX * _deviationX
 				End If
-			Next _caseIndex2
+			Next _currentVar
 		Next _caseIndex
 
 	End Sub
@@ -122,11 +122,11 @@ Partial Friend NotInheritable Class StatsReport
 			Next _caseIndex
 			Call ChartHelpers.PollForCancel()
 
-			For _caseIndex2 = 1 To _categoryLimit
+			For _currentVar = 1 To _variableCount
 				For _tempGroup = 1 To _currentModel
-					_scaledMatrix(_tempGroup, _caseIndex2) = _sumMatrix(_tempGroup, _caseIndex2)
+					_scaledMatrix(_tempGroup, _currentVar) = _sumMatrix(_tempGroup, _currentVar)
 				Next _tempGroup
-			Next _caseIndex2
+			Next _currentVar
 			Call ChartHelpers.PollForCancel()
 		End If
 

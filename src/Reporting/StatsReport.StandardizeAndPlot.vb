@@ -13,18 +13,18 @@ Partial Friend NotInheritable Class StatsReport
 
         ' Dependent Variable
         _caseCount = _responseIndex
-        ReDim _dataRow(_categoryLimit)
+        ReDim _dataRow(_variableCount)
 
-        ReDim _sumMatrix(_lastIndex, _categoryLimit)
+        ReDim _sumMatrix(_lastIndex, _variableCount)
 
 
         ReDim _weightRatio(_lastIndex)
         ReDim _dampingFactor(_lastIndex)
         ReDim _groupSizes2(_lastIndex)
         ReDim _assignedSegment(_lastIndex)
-        ReDim _means(_categoryLimit)
-        ReDim _stdDevs(_categoryLimit)
-        ReDim _validCounts(_categoryLimit)
+        ReDim _means(_variableCount)
+        ReDim _stdDevs(_variableCount)
+        ReDim _validCounts(_variableCount)
 
         ' Here we set up the workspace for picking the best k cases
         _expectedPoints = CDbl(_lastIndex - _firstIndex + 1) * _predictorCount
@@ -142,11 +142,11 @@ Partial Friend NotInheritable Class StatsReport
 
         ' _dataValues receives the row for this case. A value that cannot be read holds the
         ' -1.7E+308 marker tested below.
-        ProcDataHelpers.LoadRowValuesOrBlank(_caseRecords(_caseIndex).Offset, _categoryLimit, _valuesX, _dataValues, _errorCode)
+        ProcDataHelpers.LoadRowValuesOrBlank(_caseRecords(_caseIndex).Offset, _variableCount, _valuesX, _dataValues, _errorCode)
 
 
         ' Loop through the X variables
-        For _tempLimit = 1 To _categoryLimit
+        For _tempLimit = 1 To _variableCount
 
             _caseSum = CDbl(_dataValues(_valuesX(_tempLimit).VarNo))
             ' -1.7E+308 marks a missing value. It is passed through unscaled so later checks still
@@ -164,19 +164,19 @@ Partial Friend NotInheritable Class StatsReport
         _groupDistance = 0.0#
         ' _printHeight counts only the non-missing values.
         _printHeight = 0
-        For _caseIndex2 = 1 To _categoryLimit
+        For _currentVar = 1 To _variableCount
             ' Note missing values in Y when testing by jacks
-            If _dataRow(_caseIndex2) <> -1.7E+308 Then
+            If _dataRow(_currentVar) <> -1.7E+308 Then
                 _printHeight = _printHeight + 1
-                _pairDifference = _dataRow(_caseIndex2) - _sumMatrix(_varIndex, _caseIndex2)
+                _pairDifference = _dataRow(_currentVar) - _sumMatrix(_varIndex, _currentVar)
                 _groupDistance = _groupDistance + _pairDifference * _pairDifference
             End If
         Next
         If _printHeight > 0 Then
-            ' Mean squared residual over the present values, scaled up to all _categoryLimit slots
+            ' Mean squared residual over the present values, scaled up to all _variableCount slots
             ' before the root. With a sum of 6 over 3 present values of 4, that is 6 / 3 * 4 = 8,
             ' so the error is about 2.83.
-            _groupDistance = _groupDistance / _printHeight * _categoryLimit
+            _groupDistance = _groupDistance / _printHeight * _variableCount
             _groupDistance = Math.Sqrt(_groupDistance)
 
         Else
@@ -198,13 +198,13 @@ Partial Friend NotInheritable Class StatsReport
             _maxLevel = _caseCount
 
 
-            If _categoryLimit > 1 Then
+            If _variableCount > 1 Then
 
                 ' Loop through the X variables
-                For _firstVar = 1 To _categoryLimit - 1
+                For _firstVar = 1 To _variableCount - 1
 
                     ' Loop through the matrix columns (X variables)
-                    For _secondVar = _firstVar + 1 To _categoryLimit
+                    For _secondVar = _firstVar + 1 To _variableCount
 
                         ' Plot the correlation with column j.
                         BuildScatterPlot()

@@ -106,7 +106,7 @@ Namespace Reporting
         Private _predictorCount As Integer
         Private _responseIndex As Integer
         Private _recordCount As Integer
-        Private _categoryLimit As Integer
+        Private _variableCount As Integer
         Private _targetIndex As Integer
         Private _averageValue As Double
         Private _panelObjects As Reporting2.PanelObjType()
@@ -158,7 +158,7 @@ Namespace Reporting
         Private _meanMatrix As Double(,)
         Private _expectedPoints As Double
         Private _crossMatrix As Double(,)
-        Private _caseIndex2 As Integer
+        Private _currentVar As Integer
         Private _factorOffset As Integer
         Private _factors As Factors.FactorType()
         Private _variableName As String
@@ -229,10 +229,10 @@ Namespace Reporting
             _predictorCount = CInt(SpecialFunctions.ToDouble2(_panelObjects(6).V(0)))
             _maxIterations = CInt(SpecialFunctions.ToDouble2(_panelObjects(7).V(0)))
             _percentage = SpecialFunctions.ToDouble2(_panelObjects(8).V(0))
-            ProcDataHelpers.InitializeFactors(_panelObjects(1).V(0), 0, 0, _categoryLimit, _factors)
+            ProcDataHelpers.InitializeFactors(_panelObjects(1).V(0), 0, 0, _variableCount, _factors)
             ' A count below 1 means no variable was chosen, so the procedure stops with message
             ' 37.
-            If _categoryLimit < 1 Then
+            If _variableCount < 1 Then
                 _errorText = _messages(37)
                 GoTo ReportError
             End If
@@ -252,14 +252,14 @@ Namespace Reporting
             _currentLevel = 0
             ' The label column takes the slot after the variables. With 3 variables and a label
             ' column, slots 1 to 3 hold variables and slot 4 holds the label.
-            If _labelColumn > 0 Then _targetIndex = _categoryLimit + 1 Else _targetIndex = _categoryLimit
+            If _labelColumn > 0 Then _targetIndex = _variableCount + 1 Else _targetIndex = _variableCount
             ' Both arrays are used from index 1. Slot 0 of _variableLabels holds message 3, and
             ' _valuesX(0) is not filled here.
-            ReDim _variableLabels(_categoryLimit)
+            ReDim _variableLabels(_variableCount)
             _variableLabels(0) = _messages(3)
             ReDim _valuesX(_targetIndex)
             _maxVarNo = 0
-            For _loopIndex = 1 To _categoryLimit
+            For _loopIndex = 1 To _variableCount
                 _variableLabels(_loopIndex) = ProcDataHelpers.GetVarDisplayName(_factors(_loopIndex), _factorOffset, 0)
                 _valuesX(_loopIndex) = _factors(_loopIndex).Var
                 ' Tracks the highest sheet column used, so the label column is included below.
