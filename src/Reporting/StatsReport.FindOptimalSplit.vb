@@ -34,18 +34,18 @@ Partial Friend NotInheritable Class StatsReport
 
             For _currentIndex = 1 To 2
                 _bestDistances(_currentIndex) = 0
-                _printHeight = 0
+                _presentCount = 0
 
                 For _currentVar = 1 To _variableCount
-                    ' A value of -1.7E+308 is skipped and does not count toward _printHeight.
+                    ' A value of -1.7E+308 is skipped and does not count toward _presentCount.
                     If _dataRow(_currentVar) = -1.7E+308 Then GoTo l765
                     _groupDistance = (_dataRow(_currentVar) - _sumMatrix(_currentIndex, _currentVar))
                     _bestDistances(_currentIndex) = _bestDistances(_currentIndex) + _groupDistance * _groupDistance
-                    _printHeight = _printHeight + 1
+                    _presentCount = _presentCount + 1
 l765:
                 Next _currentVar
                 'scale the sum of squares for each cluster
-                _bestDistances(_currentIndex) = _bestDistances(_currentIndex) / _printHeight * _variableCount
+                _bestDistances(_currentIndex) = _bestDistances(_currentIndex) / _presentCount * _variableCount
             Next _currentIndex
 
             'if the sum of squares in the first cluster is greater than that
@@ -63,22 +63,22 @@ l765:
             'loop for clusters 3 to the desired number of clusters
             For _groupIndex = 3 To _clusterCount
                 _pairDifference = 0
-                _printHeight = 0
+                _presentCount = 0
 
                 For _currentVar = 1 To _variableCount
                     If _dataRow(_currentVar) = -1.7E+308 Then GoTo l770
                     _candidateSum = (_dataRow(_currentVar) - _sumMatrix(_groupIndex, _currentVar))
-                    _printHeight = _printHeight + 1
+                    _presentCount = _presentCount + 1
                     _pairDifference = _pairDifference + _candidateSum * _candidateSum
                     ' Stop early once this partial sum reaches the second-best distance. The
-                    ' scaling factor _variableCount / _printHeight is at least 1, so the scaled
+                    ' scaling factor _variableCount / _presentCount is at least 1, so the scaled
                     ' value still fails the test below.
                     If _pairDifference >= _bestDistances(2) Then Exit For
 l770:
                 Next _currentVar
 
                 'scale the sum of squares for this cluster
-                _pairDifference = _pairDifference / _printHeight * _variableCount
+                _pairDifference = _pairDifference / _presentCount * _variableCount
 
                 'if the sum of squares of this cluster is smaller than that of the
                 'best clusters then interchange them
@@ -241,7 +241,7 @@ l790:
             ' distance of any case to any centre.
             For _varIndex = 1 To _currentModel
                 _clusterStdDev = 0
-                _printWidth = 0
+                _centrePresentCount = 0
                 For _currentVar = 1 To _variableCount
                     If _dataRow(_currentVar) = -1.7E+308 Then GoTo l1125
                     _groupDistance = (_dataRow(_currentVar) - _sumMatrix(_varIndex, _currentVar))
@@ -253,11 +253,11 @@ l790:
                         _averageValue = _averageValue + 1
                     End If
                     _clusterStdDev = _clusterStdDev + _groupDistance
-                    _printWidth = _printWidth + 1
+                    _centrePresentCount = _centrePresentCount + 1
 l1125:
                 Next _currentVar
-                If _printWidth > 0 Then
-                    _clusterStdDev = Math.Sqrt(_clusterStdDev / _printWidth * _variableCount)
+                If _centrePresentCount > 0 Then
+                    _clusterStdDev = Math.Sqrt(_clusterStdDev / _centrePresentCount * _variableCount)
                     If _maxSpread < _clusterStdDev Then _maxSpread = _clusterStdDev
                 End If
             Next _varIndex

@@ -22,17 +22,17 @@ Partial Friend NotInheritable Class StatsReport
 					If _recordCount <= _assignedSegment(_firstGroup) Then
 						'compute error sum of squares for present location of column
 						_groupDistance = 0.0R
-						_printHeight = 0
+						_presentCount = 0
 						For _currentVar = 1 To _variableCount 'loop over points for error sum of squares
 							If _dataRow(_currentVar) <> -1.7E+308 Then
-								_printHeight = _printHeight + 1
+								_presentCount = _presentCount + 1
 								_pairDifference = _dataRow(_currentVar) - _sumMatrix(_firstGroup, _currentVar)
 								_groupDistance = _groupDistance + _pairDifference * _pairDifference
 							End If
 						Next
 						' Missing values (-1.7E+308) are skipped, and the sum is rescaled to all
 						' variables. For example, 3 of 4 present with a sum of 6 gives 6/3*4 = 8.
-						_groupDistance = _groupDistance / _printHeight * _variableCount
+						_groupDistance = _groupDistance / _presentCount * _variableCount
 						_caseRecords(_caseIndex).Criterion = _groupDistance * _weightRatio(_firstGroup)
 					End If
 					If _recordCount < _assignedSegment(_firstGroup) _
@@ -40,17 +40,17 @@ Partial Friend NotInheritable Class StatsReport
 						'get an upper bound on error sum of squares using the updating formulas
 						_thresholdValue = _caseRecords(_caseIndex).Criterion / _dampingFactor(_secondGroup)
 						_candidateDistance = 0.0R
-						_printHeight = 0
+						_presentCount = 0
 						For _currentVar = 1 To _variableCount
 							If _dataRow(_currentVar) <> -1.7E+308 Then
 								_groupSumSquares = _dataRow(_currentVar) - _sumMatrix(_secondGroup, _currentVar)
 								_candidateDistance = _candidateDistance + _groupSumSquares * _groupSumSquares
-								_printHeight = _printHeight + 1
+								_presentCount = _presentCount + 1
 								' The scan stops once the partial sum already reaches the limit.
 								If _candidateDistance >= _thresholdValue Then Exit For
 							End If
 						Next
-						_candidateDistance = _candidateDistance / _printHeight * _variableCount
+						_candidateDistance = _candidateDistance / _presentCount * _variableCount
 						If _candidateDistance < _thresholdValue Then
 							_stepCount = 0
 							_iterationCount = 0
@@ -117,27 +117,27 @@ Partial Friend NotInheritable Class StatsReport
 				If _assignedSegment(_firstGroup) <> 0 Then
 					'compute error sum of squares for present location of column
 					_groupSumSquares = 0.0R
-					_printHeight = 0
+					_presentCount = 0
 					For _currentVar = 1 To _variableCount 'loop over points for error sum of squares
 						If _dataRow(_currentVar) <> -1.7E+308 Then
 							_caseDifference = _dataRow(_currentVar) - _sumMatrix(_firstGroup, _currentVar)
 							_groupSumSquares = _groupSumSquares + _caseDifference * _caseDifference
-							_printHeight = _printHeight + 1
+							_presentCount = _presentCount + 1
 						End If
 					Next
-					_caseRecords(_caseIndex).Criterion = _groupSumSquares * _weightRatio(_firstGroup) / _printHeight * _variableCount
+					_caseRecords(_caseIndex).Criterion = _groupSumSquares * _weightRatio(_firstGroup) / _presentCount * _variableCount
 				End If
 				'get an upper bound on error sum of squares using the updating formulas
 				_groupDistance = 0.0R
-				_printHeight = 0
+				_presentCount = 0
 				For _currentVar = 1 To _variableCount
 					If _dataRow(_currentVar) <> -1.7E+308 Then
 						_pairDifference = _dataRow(_currentVar) - _sumMatrix(_secondGroup, _currentVar)
 						_groupDistance = _groupDistance + _pairDifference * _pairDifference
-						_printHeight = _printHeight + 1
+						_presentCount = _presentCount + 1
 					End If
 				Next
-				_thresholdValue = _groupDistance * _dampingFactor(_secondGroup) / _printHeight * _variableCount
+				_thresholdValue = _groupDistance * _dampingFactor(_secondGroup) / _presentCount * _variableCount
 				For _groupIndex = 1 To _clusterCount
 					' A group is tried only if it or the case's own group changed within the last
 					' _caseCount cases.
@@ -145,16 +145,16 @@ Partial Friend NotInheritable Class StatsReport
 						If _groupIndex <> _firstGroup And _groupIndex <> _lineStyle Then
 							_thresholdLimit = _thresholdValue / _dampingFactor(_groupIndex)
 							_candidateSum = 0.0R
-							_printHeight = 0
+							_presentCount = 0
 							For _currentVar = 1 To _variableCount
 								If _dataRow(_currentVar) <> -1.7E+308 Then
 									_candidateDistance = _dataRow(_currentVar) - _sumMatrix(_groupIndex, _currentVar)
 									_candidateSum = _candidateSum + _candidateDistance * _candidateDistance
-									_printHeight = _printHeight + 1
+									_presentCount = _presentCount + 1
 									If _candidateSum >= _thresholdLimit Then Exit For
 								End If
 							Next
-							_candidateSum = _candidateSum / _printHeight * _variableCount
+							_candidateSum = _candidateSum / _presentCount * _variableCount
 							If _candidateSum < _thresholdLimit Then
 								_thresholdValue = _candidateSum * _dampingFactor(_groupIndex)
 								_secondGroup = _groupIndex

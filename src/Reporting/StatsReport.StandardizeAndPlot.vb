@@ -162,21 +162,21 @@ Partial Friend NotInheritable Class StatsReport
         ' Regression:  Calculate the standard error of the estimate.
 
         _groupDistance = 0.0#
-        ' _printHeight counts only the non-missing values.
-        _printHeight = 0
+        ' _presentCount counts only the non-missing values.
+        _presentCount = 0
         For _currentVar = 1 To _variableCount
             ' Note missing values in Y when testing by jacks
             If _dataRow(_currentVar) <> -1.7E+308 Then
-                _printHeight = _printHeight + 1
+                _presentCount = _presentCount + 1
                 _pairDifference = _dataRow(_currentVar) - _sumMatrix(_varIndex, _currentVar)
                 _groupDistance = _groupDistance + _pairDifference * _pairDifference
             End If
         Next
-        If _printHeight > 0 Then
+        If _presentCount > 0 Then
             ' Mean squared residual over the present values, scaled up to all _variableCount slots
             ' before the root. With a sum of 6 over 3 present values of 4, that is 6 / 3 * 4 = 8,
             ' so the error is about 2.83.
-            _groupDistance = _groupDistance / _printHeight * _variableCount
+            _groupDistance = _groupDistance / _presentCount * _variableCount
             _groupDistance = Math.Sqrt(_groupDistance)
 
         Else

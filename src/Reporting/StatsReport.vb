@@ -90,8 +90,8 @@ Namespace Reporting
         Private _gradient As Double
         Private _matPrintMode As MatrixPrintHelpers.MatPrintType
         Private _assignedSegment As Integer()
-        Private _printWidth As Integer
-        Private _printHeight As Integer
+        Private _centrePresentCount As Integer
+        Private _presentCount As Integer
         Private _validCounts As Integer()
         Private _countMatrix As Integer(,)
         Private _categoryCounts As Integer()
