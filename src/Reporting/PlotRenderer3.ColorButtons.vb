@@ -288,22 +288,22 @@ Partial Module PlotRenderer3
 
 
     ''' <summary>
-    ''' Sets Check when obj is a usable value within optional inclusive limits. -1.7E+308 marks "no
-    ''' value" for Value and "no limit" for Min and Max. obj is converted to Double implicitly, so
+    ''' Sets Check when rawValue is a usable value within optional inclusive limits. -1.7E+308 marks "no
+    ''' value" for Value and "no limit" for Min and Max. rawValue is converted to Double implicitly, so
     ''' text that is not a number raises an exception. A GraphPurpose other than 0 to 2 leaves Check
     ''' False.
     ''' </summary>
-    Public Sub ValidateBoundedValue(ByRef obj As Object, ByVal GraphPurpose As Integer, ByVal Min As Double, ByVal Max As Double, ByRef Value As Double, ByRef Check As Boolean)
+    Public Sub ValidateBoundedValue(ByRef rawValue As Object, ByVal GraphPurpose As Integer, ByVal Min As Double, ByVal Max As Double, ByRef Value As Double, ByRef Check As Boolean)
         Check = False
         Select Case GraphPurpose
             Case 0
                 ' Any Value
-                Value = obj
+                Value = rawValue
                 If Value <> -1.7E+308 Then
                     Check = True
                 End If
             Case 1
-                Value = obj
+                Value = rawValue
                 If Value <> -1.7E+308 Then
                     If Max = -1.7E+308 Then
                         If Min = -1.7E+308 Then
@@ -328,7 +328,7 @@ Partial Module PlotRenderer3
                 End If
             Case 2
                 ' > 0
-                Value = obj
+                Value = rawValue
                 ' Mode 2 requires a value above zero, so the marker value fails here as well.
                 If Value > 0 Then
                     If Max = -1.7E+308 Then
@@ -358,24 +358,24 @@ Partial Module PlotRenderer3
     ''' <summary>
     ''' Like ValidateBoundedValue without limits. Modes 0 and 1 act the same.
     ''' </summary>
-    Public Sub TryReadValue(ByRef obj As Object, ByVal GraphPurpose As Integer, ByRef Value As Double, ByRef Check As Boolean)
+    Public Sub TryReadValue(ByRef rawValue As Object, ByVal GraphPurpose As Integer, ByRef Value As Double, ByRef Check As Boolean)
         Check = False
         Select Case GraphPurpose
             Case 0
                 ' Any Value
-                Value = obj
+                Value = rawValue
                 If Value <> -1.7E+308 Then
                     Check = True
                 End If
             Case 1
-                Value = obj
+                Value = rawValue
                 If Value <> -1.7E+308 Then
                     Check = True
                 End If
             Case 2
                 ' > 0
-                Value = obj
-                If obj > 0 Then
+                Value = rawValue
+                If rawValue > 0 Then
                     Check = True
                 End If
         End Select
@@ -383,19 +383,19 @@ Partial Module PlotRenderer3
 
 
     ''' <summary>
-    ''' Moves obj into the limits instead of rejecting it. In modes 1 and 2 Check is always True,
+    ''' Moves rawValue into the limits instead of rejecting it. In modes 1 and 2 Check is always True,
     ''' even when Value is the marker and is left unchanged.
     ''' </summary>
-    Public Sub ClampValue(ByRef Obj As Object, ByVal GraphPurpose As Integer, ByVal Min As Double, ByVal Max As Double, ByRef Value As Double, ByRef Check As Boolean)
+    Public Sub ClampValue(ByRef rawValue As Object, ByVal GraphPurpose As Integer, ByVal Min As Double, ByVal Max As Double, ByRef Value As Double, ByRef Check As Boolean)
         Check = False
 		Select Case GraphPurpose
 			Case 0 ' Any
-				Value = Obj
+				Value = rawValue
 				If Value <> -1.7E+308 Then
 					Check = True
 				End If
 			Case 1
-				Value = Obj
+				Value = rawValue
 				If Value <> -1.7E+308 Then
 					If Max = -1.7E+308 Then
 						If Min <> -1.7E+308 Then
@@ -415,7 +415,7 @@ Partial Module PlotRenderer3
 				End If
 				Check = True
 			Case 2 ' Positive
-				Value = Obj
+				Value = rawValue
 				If Value <> -1.7E+308 Then
 					If Value > 0 Then
 						If Max = -1.7E+308 Then
@@ -447,17 +447,17 @@ Partial Module PlotRenderer3
     ''' <summary>
     ''' Same as ClampValue; bMinMaxOK turns False whenever Value had to be changed.
     ''' </summary>
-    Public Sub ClampValueWithFlag(ByRef Obj As Object, ByVal GraphPurpose As Integer, ByVal Min As Double, ByVal Max As Double, ByRef Value As Double, ByRef Check As Boolean, ByRef bMinMaxOK As Boolean)
+    Public Sub ClampValueWithFlag(ByRef rawValue As Object, ByVal GraphPurpose As Integer, ByVal Min As Double, ByVal Max As Double, ByRef Value As Double, ByRef Check As Boolean, ByRef bMinMaxOK As Boolean)
         Check = False
         bMinMaxOK = True
 		Select Case GraphPurpose
 			Case 0 ' Any
-				Value = Obj
+				Value = rawValue
 				If Value <> -1.7E+308 Then
 					Check = True
 				End If
 			Case 1
-				Value = Obj
+				Value = rawValue
 				If Value <> -1.7E+308 Then
 					If Max = -1.7E+308 Then
 						If Min <> -1.7E+308 Then
@@ -480,7 +480,7 @@ Partial Module PlotRenderer3
 				End If
 				Check = True
 			Case 2 ' Positive
-				Value = Obj
+				Value = rawValue
 				If Value <> -1.7E+308 Then
 					If Value > 0 Then
 						If Max = -1.7E+308 Then
