@@ -49,8 +49,8 @@ ByRef panelForm As ZENDEZO.PanelFrm)
         ' bounds of plus and minus 1.7E+308 let any finite value through.
         Fit.T.NumWaves = SeriesModule.BuildSequence(0, CStr(waveText), Fit.T.Wave, -1.7E+308, 1.7E+308)
 
-        SpareText1 = ListSamples.BuildPatternForLevel(PanelObjects(11).V(0), OutputMode)
-        SpareText2 = ListSamples.BuildPatternForLevel(PanelObjects(12).V(0), OutputMode)
+        YFormat = ListSamples.BuildPatternForLevel(PanelObjects(11).V(0), OutputMode)
+        XFormat = ListSamples.BuildPatternForLevel(PanelObjects(12).V(0), OutputMode)
         ValueFormat = ListSamples.BuildPatternForLevel(PanelObjects(13).V(0), OutputMode)
         GradientFormat = ListSamples.BuildPatternForLevel(PanelObjects(14).V(0), OutputMode)
         RatioFormat = ListSamples.BuildPatternForLevel(PanelObjects(15).V(0), OutputMode)
@@ -264,7 +264,7 @@ ByRef panelForm As ZENDEZO.PanelFrm)
         If (Len(ErrorMessage) > 0) Then GoTo JMP1
         ChartHelpers.PollForCancel()
 
-        FitRoutines.PrepareFitData(Fit.FPT, ValueItems, SpareObjects1, ObsValues, SpareVector1, SpareMatrix1, _
+        FitRoutines.PrepareFitData(Fit.FPT, ValueItems, SpareObjects1, ObsValues, SpareVector1, XPowers, _
          ObsWeights, TransformedX, TransformedY, RawX, RawY, PrepareErrorCode)
 
         ChartHelpers.PollForCancel()

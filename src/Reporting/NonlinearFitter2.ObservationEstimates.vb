@@ -121,10 +121,10 @@ Namespace Reporting
                 'reset counter
                 ObsLoopIndex = 0
                 TransformedX(0) = TransformedX(RowNo)
-                SpareValue7 = TransformedX(ObsLoopIndex)
-                For SpareInt22 = 2 To Fit.FPT.MaxPower
-                    SpareValue7 *= TransformedX(ObsLoopIndex)
-                    SpareMatrix1(SpareInt22, ObsLoopIndex) = SpareValue7
+                PowerOfX = TransformedX(ObsLoopIndex)
+                For PowerIndex = 2 To Fit.FPT.MaxPower
+                    PowerOfX *= TransformedX(ObsLoopIndex)
+                    XPowers(PowerIndex, ObsLoopIndex) = PowerOfX
                 Next
                 ComputeGradients()
                 Estimate = BaseEstimate
@@ -175,7 +175,7 @@ Namespace Reporting
             If XValue <> -1.7E+308 Then
                 ObsLoopIndex = 0
                 TransformedX(0) = CDbl(XValue)
-                SpareValue7 = TransformedX(ObsLoopIndex)
+                PowerOfX = TransformedX(ObsLoopIndex)
                 ComputeGradients()
                 Estimate = BaseEstimate
                 ' Here x is used as given, without the back-transform or bias correction applied
@@ -245,7 +245,7 @@ Namespace Reporting
             Fit.FPT.CantCompute = 0
             Fit.FPT.NumNmObs = 0
             BaseSumSquares = 0.0#
-            SpareValue13 = 0.0#
+            SumTransformedY = 0.0#
             ObsSkipped = 1
             ' The total sum of squares below is corrected for the mean. For observed values 1, 2
             ' and 3 it is 14 - 6*6/3 = 2. Only rows whose residual is not missing count toward n
@@ -257,7 +257,7 @@ Namespace Reporting
                 If LastObsValue <> -1.7E+308 Then
                     Fit.FPT.NumNmObs += 1
                     Fit.FPT.SSError = Fit.FPT.SSError + LastObsValue * LastObsValue
-                    SpareValue13 = SpareValue13 + TransformedY(ObsLoopIndex)
+                    SumTransformedY = SumTransformedY + TransformedY(ObsLoopIndex)
                     BaseSumSquares = BaseSumSquares + TransformedY(ObsLoopIndex) * TransformedY(ObsLoopIndex)
                 End If
             Next ObsLoopIndex
@@ -266,7 +266,7 @@ Namespace Reporting
             If Fit.FPT.NumNmObs <= 0 Then
                 Exit Sub
             End If
-            Fit.FPT.CtotalSS = BaseSumSquares - SpareValue13 * SpareValue13 / Fit.FPT.NumNmObs
+            Fit.FPT.CtotalSS = BaseSumSquares - SumTransformedY * SumTransformedY / Fit.FPT.NumNmObs
         End Sub
     End Class
 End Namespace

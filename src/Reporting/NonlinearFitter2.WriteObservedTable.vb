@@ -22,10 +22,10 @@ Namespace Reporting
                     AutoReportModule.SetReportTitleOnly(StringTable.ReadString(838018), 0, ReportSession)
                     ' The level is 100*(1-Alpha); for example, Alpha 0.05 gives 95, followed by
                     ' the suffix text.
-                    SpareText6 = ListSamples.FormatNumberValue(100 * (1 - Fit.FPT.Alpha), AlphaFormat) & StringTable.ReadString(29421)
+                    ConfidenceLabel = ListSamples.FormatNumberValue(100 * (1 - Fit.FPT.Alpha), AlphaFormat) & StringTable.ReadString(29421)
                     AutoReportModule.Invoke(StringTable.ReadString(525881), 0, "", 0, "", 0, StringTable.ReadString(567592), 0, StringTable.ReadString(370220) & _
-                        SpareText6, 0, StringTable.ReadString(370291) & _
-                        SpareText6, 0, ReportSession)
+                        ConfidenceLabel, 0, StringTable.ReadString(370291) & _
+                        ConfidenceLabel, 0, ReportSession)
 
                     AutoReportModule.Invoke(StringTable.ReadString(834490), 0, Fit.FPT.LabX, 0, Fit.FPT.LabY, 0, StringTable.ReadString(294819), 0, StringTable.ReadString(931420), 0, StringTable.ReadString(931420), 0, StringTable.ReadString(58383), 0, ReportSession)
 
@@ -39,12 +39,12 @@ Namespace Reporting
                 vntList(1) = RowNo.ToString
                 ' Both vectors are indexed by observation number from 1, so each needs at least
                 ' NumObs+1 elements.
-                vntList(2) = ListSamples.FormatNumberValue(RawX(RowNo), SpareText2)
-                vntList(3) = ListSamples.FormatNumberValue(RawY(RowNo), SpareText1)
-                vntList(4) = ListSamples.FormatNumberValue(Estimate, SpareText1)
-                vntList(5) = ListSamples.FormatNumberValue(LowerLimit, SpareText1)
-                vntList(6) = ListSamples.FormatNumberValue(UpperLimit, SpareText1)
-                vntList(7) = ListSamples.FormatNumberValue(Residual, SpareText1)
+                vntList(2) = ListSamples.FormatNumberValue(RawX(RowNo), XFormat)
+                vntList(3) = ListSamples.FormatNumberValue(RawY(RowNo), YFormat)
+                vntList(4) = ListSamples.FormatNumberValue(Estimate, YFormat)
+                vntList(5) = ListSamples.FormatNumberValue(LowerLimit, YFormat)
+                vntList(6) = ListSamples.FormatNumberValue(UpperLimit, YFormat)
+                vntList(7) = ListSamples.FormatNumberValue(Residual, YFormat)
 
                 AutoReportModule.AppendValues(vntList(1), 0, vntList(2), OutputMode, vntList(3), OutputMode, vntList(4), OutputMode, vntList(5), OutputMode, vntList(6), OutputMode, vntList(7), OutputMode, ReportSession, "", 0)
 
@@ -69,10 +69,10 @@ Namespace Reporting
                     HeadersWritten = 1
 
                     AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1139997), 0, ReportSession)
-                    SpareText6 = ListSamples.FormatNumberValue(100 * (1 - Fit.FPT.Alpha), AlphaFormat) & StringTable.ReadString(29421)
+                    ConfidenceLabel = ListSamples.FormatNumberValue(100 * (1 - Fit.FPT.Alpha), AlphaFormat) & StringTable.ReadString(29421)
                     AutoReportModule.Invoke(StringTable.ReadString(525881), 0, StringTable.ReadString(940091), 0, StringTable.ReadString(567592), 0, StringTable.ReadString(370220) & _
-                        SpareText6, 0, StringTable.ReadString(370291) & _
-                        SpareText6, 0, ReportSession)
+                        ConfidenceLabel, 0, StringTable.ReadString(370291) & _
+                        ConfidenceLabel, 0, ReportSession)
                     AutoReportModule.Invoke(StringTable.ReadString(834490), 0, Fit.FPT.LabX, 0, StringTable.ReadString(1140076), 0, StringTable.ReadString(872413), 0, StringTable.ReadString(872413), 0, ReportSession)
 
                 End If
@@ -82,10 +82,10 @@ Namespace Reporting
                 Dim vntList(10) As Object
                 vntList(1) = RowNo.ToString
                 ' XVals is read from index 1 to NXVals.
-                vntList(2) = ListSamples.FormatNumberValue(Fit.XVals(RowNo), SpareText2)
-                vntList(3) = ListSamples.FormatNumberValue(Estimate, SpareText1)
-                vntList(4) = ListSamples.FormatNumberValue(LowerLimit, SpareText1)
-                vntList(5) = ListSamples.FormatNumberValue(UpperLimit, SpareText1)
+                vntList(2) = ListSamples.FormatNumberValue(Fit.XVals(RowNo), XFormat)
+                vntList(3) = ListSamples.FormatNumberValue(Estimate, YFormat)
+                vntList(4) = ListSamples.FormatNumberValue(LowerLimit, YFormat)
+                vntList(5) = ListSamples.FormatNumberValue(UpperLimit, YFormat)
 
                 AutoReportModule.AppendValues(vntList(1), 0, vntList(2), OutputMode, vntList(3), OutputMode, vntList(4), OutputMode, vntList(5), OutputMode, ReportSession, "", 0)
 

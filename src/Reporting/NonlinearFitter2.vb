@@ -14,7 +14,7 @@ Namespace Reporting
         Private MaxIndex As Integer
         Private Fit As RegressionModule.CFitType
         Private ReportCells As Object
-        Private SpareText6 As String
+        Private ConfidenceLabel As String
         Private HalfWidth As Double
         Private StalledParamCount As Integer
         Private SpareMatrix2(,) As Double
@@ -25,8 +25,8 @@ Namespace Reporting
         Private OutputHeader As String
         Private ParamStep As Double
         Private DegreesOfFreedom As Double
-        Private SpareText1 As String
-        Private SpareText2 As String
+        Private YFormat As String
+        Private XFormat As String
         Private ValueFormat As String
         Private GradientFormat As String
         Private RatioFormat As String
@@ -121,7 +121,7 @@ Namespace Reporting
         Private MachinePrecision As Double
         Private SpareVector1() As Double
         Private SpareInt21 As Integer
-        Private SpareInt22 As Integer
+        Private PowerIndex As Integer
         Private SpareValue17 As Double
         Private ObsValue As Double
         Private ObsWeight As Double
@@ -197,10 +197,10 @@ Namespace Reporting
         Private Numerator As Double
         Private SpareObjects1() As Object
         Private SpareObjects2() As Object
-        Private SpareMatrix1(,) As Double
+        Private XPowers(,) As Double
         Private RawX() As Double
         Private TransformedX() As Double
-        Private SpareValue7 As Double
+        Private PowerOfX As Double
         Private RowValues() As Double
         Private SpareValue8 As Double
         Private XVarNumber As Integer
@@ -212,7 +212,7 @@ Namespace Reporting
         Private SpareObjects3() As Object
         Private RawY() As Double
         Private ObservedY As Double
-        Private SpareValue13 As Double
+        Private SumTransformedY As Double
         Private TransformedY() As Double
         Private SpareValue14 As Double
         Private YVarNumber As Integer
