@@ -59,7 +59,7 @@ Partial Friend NotInheritable Class StatsReport
     End Sub
 
     ''' <summary>
-    ''' Prints one F-test row per variable 1.._categoryLimit. The title and two header rows are
+    ''' Prints one F-test row per variable 1.._variableCount. The title and two header rows are
     ''' written only before the first row, so they are skipped when _variableCount &lt; 1.
     ''' </summary>
     Private Sub PrintReport()
