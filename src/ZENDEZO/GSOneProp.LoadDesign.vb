@@ -42,18 +42,18 @@ Partial Public NotInheritable Class GSOneProp
 		Dim TailCount, MethodCount As Integer
 		Dim TailValue As Object
 
-		Sig2KFormat = ListSamples.BuildPatternForLevel(_panelObjects(151).V(0), RandomSeed)
-		ReportFooter = ListSamples.BuildPatternForLevel(_panelObjects(153).V(0), RandomSeed)
-		SponsorName = ListSamples.BuildPatternForLevel(_panelObjects(154).V(0), RandomSeed)
-		ProtocolName = ListSamples.BuildPatternForLevel(_panelObjects(152).V(0), RandomSeed)
-		N1Format = ListSamples.BuildPatternForLevel(_panelObjects(155).V(0), RandomSeed)
-		ValueFormat = ListSamples.BuildPatternForLevel(_panelObjects(156).V(0), RandomSeed)
-		PropsFormat = ListSamples.BuildPatternForLevel(_panelObjects(157).V(0), RandomSeed)
-		TotalFormat = ListSamples.BuildPatternForLevel(_panelObjects(158).V(0), RandomSeed)
-		HypothesisText = ListSamples.BuildPatternForLevel(_panelObjects(161).V(0), RandomSeed)
-		NullHypothesisText = ListSamples.BuildPatternForLevel(_panelObjects(159).V(0), RandomSeed)
-		_percentFormat = ListSamples.BuildPatternForLevel(_panelObjects(162).V(0), RandomSeed)
-		ConclusionText = ListSamples.BuildPatternForLevel(_panelObjects(160).V(0), RandomSeed)
+		Sig2KFormat = ListSamples.BuildPatternForLevel(_panelObjects(151).V(0), PatternDecimals)
+		ReportFooter = ListSamples.BuildPatternForLevel(_panelObjects(153).V(0), PatternDecimals)
+		SponsorName = ListSamples.BuildPatternForLevel(_panelObjects(154).V(0), PatternDecimals)
+		ProtocolName = ListSamples.BuildPatternForLevel(_panelObjects(152).V(0), PatternDecimals)
+		N1Format = ListSamples.BuildPatternForLevel(_panelObjects(155).V(0), PatternDecimals)
+		ValueFormat = ListSamples.BuildPatternForLevel(_panelObjects(156).V(0), PatternDecimals)
+		PropsFormat = ListSamples.BuildPatternForLevel(_panelObjects(157).V(0), PatternDecimals)
+		TotalFormat = ListSamples.BuildPatternForLevel(_panelObjects(158).V(0), PatternDecimals)
+		HypothesisText = ListSamples.BuildPatternForLevel(_panelObjects(161).V(0), PatternDecimals)
+		NullHypothesisText = ListSamples.BuildPatternForLevel(_panelObjects(159).V(0), PatternDecimals)
+		_percentFormat = ListSamples.BuildPatternForLevel(_panelObjects(162).V(0), PatternDecimals)
+		ConclusionText = ListSamples.BuildPatternForLevel(_panelObjects(160).V(0), PatternDecimals)
 
 		GroupMeanSettings.VarEstType = 1
 		GroupMeanSettings.CCType = _panelObjects(331).V(0)
@@ -269,11 +269,11 @@ Partial Public NotInheritable Class GSOneProp
 		' even: 12.5 gives 12, and 13.5 gives 14.
 		TargetN = CInt(Abs(SpecialFunctions.ToDouble2(_panelObjects(104).V(0))))
 		ExpectedDropoutRate = SpecialFunctions.ToDouble2(_panelObjects(69).V(0))
-		RandomSeed = 0
-		If RandomSeed = 1 Then
-			RandomSeed = 0
+		PatternDecimals = 0
+		If PatternDecimals = 1 Then
+			PatternDecimals = 0
 		Else
-			RandomSeed = 2
+			PatternDecimals = 2
 		End If
 		' Example: a MaximumDifference of 20 gives a CIAlpha of 0.8.
 		_looks(0).CIAlpha = 1 - MaximumDifference / 100

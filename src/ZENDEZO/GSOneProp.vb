@@ -59,7 +59,7 @@ Partial Public NotInheritable Class GSOneProp
     Private MaximumDifference As Double
     Private _label As String
     Private SimulationRuns As Integer
-    Private RandomSeed As Integer
+    Private PatternDecimals As Integer
     Private XAxisLabel As String
     Private Sig2KFormat As String
     Private ReportFooter As String

@@ -4,7 +4,7 @@ Partial Public NotInheritable Class GSOneSurv
     ''' <summary>The setting read from panel 139.</summary>
     Private _scaleMode As Integer
     ''' <summary>Set to 1 before each factor column's group statistics.</summary>
-    Private _currentGroup As Integer
+    Private _censoredLevel As Integer
 
     ''' <summary>
     ''' The designs of GSDesign that the interval report names: 2, 3, 5 and 6 get the second

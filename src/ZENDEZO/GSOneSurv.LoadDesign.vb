@@ -498,8 +498,8 @@ Partial Public NotInheritable Class GSOneSurv
             _scatterY(StageNo) = Looks(0).InfoPropsActTime(StageNo) * _scatterRatio
         Next StageNo
 
-        _randomSeed = SpecParser.ParseSingleIndex(1, PanelObjects(121).V(0))
-        FactorSpec = _randomSeed.ToString()
+        _factorVarNo = SpecParser.ParseSingleIndex(1, PanelObjects(121).V(0))
+        FactorSpec = _factorVarNo.ToString()
         ' The status is preset to 1, and any other value after the call means the column
         ' specification failed.
         FactorStatus = 1
@@ -599,9 +599,9 @@ Partial Public NotInheritable Class GSOneSurv
             ' Group statistics run once per factor column. A look whose group-1 count is below 1
             ' stops the run, and the look number is appended to the message.
             For _scatterLimit = 1 To _marginLeft
-                _currentGroup = 1
-                _dropoutCount = 2
-                CollectOneSurvivalStage(Looks, _maxIterations, _columnWidth, _factorArrayTwo(1).Var.VarNo, _factorArrayThree(1).Var.VarNo, _secondBreakParameter, _secondFactorItems, _secondDataGrid, _currentGroup, _dropoutCount, _scatterX(_maxIterations), _lowerBounds(_maxIterations), _upperBounds(_maxIterations), 0)
+                _censoredLevel = 1
+                _eventLevel = 2
+                CollectOneSurvivalStage(Looks, _maxIterations, _columnWidth, _factorArrayTwo(1).Var.VarNo, _factorArrayThree(1).Var.VarNo, _secondBreakParameter, _secondFactorItems, _secondDataGrid, _censoredLevel, _eventLevel, _scatterX(_maxIterations), _lowerBounds(_maxIterations), _upperBounds(_maxIterations), 0)
                 If Looks(_maxIterations).M1.N < 1 Then
                     _watermarkText = StringTable.ReadString(1131348) & _maxIterations.ToString()
                     GoTo L4

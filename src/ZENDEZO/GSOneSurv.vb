@@ -49,7 +49,7 @@ Partial Public NotInheritable Class GSOneSurv
     Private _secondDataGrid(,) As Object
     Private _patientsEnrolled As Integer
     Private _patientsCompleted As Integer
-    Private _dropoutCount As Integer
+    Private _eventLevel As Integer
     Private _meanDifference As Double
     Private _varianceEstimate As Double
     Private _surveyName As String
@@ -99,7 +99,7 @@ Partial Public NotInheritable Class GSOneSurv
     Private _recruitmentRate As Double
     Private _stageCount As Integer
     Private _valueLimit As Reporting.Values.ValueType
-    Private _randomSeed As Integer
+    Private _factorVarNo As Integer
     Private _cohortName As String
     Private _lowerLimit As Double
     Private _upperLimit As Double

@@ -355,7 +355,7 @@ Partial Public NotInheritable Class GSOneSurvNI
             _secondGridCells(1, 1) = _marginText : _secondGridCells(1, 2) = _pageTitle
             GlobalSettings.CurrentSheetFormat.ExtraRows = 100 : Call ChartHelpers.PollForCancel()
             For _iterationLimit = 1 To _repeatCount
-                _maxColumns = 1 : _rowOffset = 2 : Call CollectOneSurvivalStage(Looks, _columnIndex, _visibleRows, _columnFactors(1).Var.VarNo, _summaryFactors(1).Var.VarNo, _secondBreakParameter, _secondFactors, _secondGridCells, _maxColumns, _rowOffset, StageTimes(_columnIndex), _primaryValues(_columnIndex), _secondaryValues(_columnIndex), If(Looks(0).AlternativeHypo = 1, Looks(0).NIM, -Looks(0).NIM))
+                _censoredLevel = 1 : _eventLevel = 2 : Call CollectOneSurvivalStage(Looks, _columnIndex, _visibleRows, _columnFactors(1).Var.VarNo, _summaryFactors(1).Var.VarNo, _secondBreakParameter, _secondFactors, _secondGridCells, _censoredLevel, _eventLevel, StageTimes(_columnIndex), _primaryValues(_columnIndex), _secondaryValues(_columnIndex), If(Looks(0).AlternativeHypo = 1, Looks(0).NIM, -Looks(0).NIM))
                 ' The message ends with the number of the failing look.
                 If Looks(_columnIndex).M1.N < 1.0# Then _fontFamily = StringTable.ReadString(1131348) & _columnIndex.ToString : GoTo ErrorHandler
             Next

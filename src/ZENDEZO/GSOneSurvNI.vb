@@ -54,8 +54,8 @@ Partial Public NotInheritable Class GSOneSurvNI
 	Private _secondFactors() As Reporting.Factors.FactorType
 	Private _secondGridCells(,) As Object
 	Private _maxRows As Integer
-	Private _maxColumns As Integer
-	Private _rowOffset As Integer
+	Private _censoredLevel As Integer
+	Private _eventLevel As Integer
 	Private _lowerLimit As Double
 	Private _upperLimit As Double
 	Private _nameText As String

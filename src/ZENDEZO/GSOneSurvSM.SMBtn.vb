@@ -625,9 +625,9 @@ Partial Public NotInheritable Class GSOneSurvSM
                 ChartHelpers.PollForCancel()
 
                 For _dataIndex = 1 To _tickCount
-                    _pageCount = 1
-                    _selectedIndex = 2
-                    CollectOneSurvivalStage(Looks, _maxStages, _fontSize, _factorColumns(1).Var.VarNo, _factorLevels(1).Var.VarNo, _secondBreakParameter, _secondFactorList, _secondCellGrid, _pageCount, _selectedIndex, ActualTimes(_maxStages), _observedValues(_maxStages), _expectedValues(_maxStages), If(Looks(0).AlternativeHypo = 1, -Looks(0).NIM, Looks(0).NIM))
+                    _censoredLevel = 1
+                    _eventLevel = 2
+                    CollectOneSurvivalStage(Looks, _maxStages, _fontSize, _factorColumns(1).Var.VarNo, _factorLevels(1).Var.VarNo, _secondBreakParameter, _secondFactorList, _secondCellGrid, _censoredLevel, _eventLevel, ActualTimes(_maxStages), _observedValues(_maxStages), _expectedValues(_maxStages), If(Looks(0).AlternativeHypo = 1, -Looks(0).NIM, Looks(0).NIM))
                     ' ComputeLookStage works on the stage in _maxStages. The stage needs at least
                     ' one subject in M1, and the message names the stage.
                     If Looks(_maxStages).M1.N < 1 Then

@@ -91,9 +91,9 @@ Partial Public NotInheritable Class GSOneSurvSM
         Private _secondCellGrid(,) As Object    'in Chi-square test with column format data
         Private _pageIndex As Integer
 
-        Private _pageCount As Integer
+        Private _censoredLevel As Integer
 
-        Private _selectedIndex As Integer    'variable needed for a result report holds the number of simulation trials
+        Private _eventLevel As Integer
         Private _minValue As Double
         Private _maxValue As Double
         ''' <summary>

@@ -628,9 +628,9 @@ Partial Public NotInheritable Class GSTwoSurvNI
             For _selectionStart = 1 To _eventStage
                 For _columnCount = 1 To _breakParms.NumBreaks
                     For _lookIndex = _columnCount + 1 To _breakParms.NumBreaks
-                        _maxIterations = 1
-                        _randomSeed = 2
-                        CollectTwoSurvivalStage(_looks, _significantDigits, _looksRemaining, _interactionFactors(1).Var.VarNo, _nuisanceFactors(1).Var.VarNo, _columnCount, _lookIndex, _breakParms, _factors, _gridValues, _altBreakParameters, _altFactors, _gridDisplay, _maxIterations, _randomSeed, _timePoints(_significantDigits), _lowerCurve(_significantDigits), _upperCurve(_significantDigits))
+                        _censoredLevel = 1
+                        _eventLevel = 2
+                        CollectTwoSurvivalStage(_looks, _significantDigits, _looksRemaining, _interactionFactors(1).Var.VarNo, _nuisanceFactors(1).Var.VarNo, _columnCount, _lookIndex, _breakParms, _factors, _gridValues, _altBreakParameters, _altFactors, _gridDisplay, _censoredLevel, _eventLevel, _timePoints(_significantDigits), _lowerCurve(_significantDigits), _upperCurve(_significantDigits))
                         If _looks(_significantDigits).M1.N < 1 Then
                             _commentText = StringTable.ReadString(1138526) & _significantDigits.ToString()
                             GoTo L4

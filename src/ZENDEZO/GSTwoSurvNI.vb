@@ -51,8 +51,8 @@ Partial Public NotInheritable Class GSTwoSurvNI
     Private _altFactors() As Reporting.Factors.FactorType
     Private _gridDisplay(,) As Object
     Private _decimalPlaces As Integer
-    Private _maxIterations As Integer
-    Private _randomSeed As Integer
+    Private _censoredLevel As Integer
+    Private _eventLevel As Integer
     Private _lowerBound As Double
     Private _upperBound As Double
     Private _trialLabel As String

@@ -718,9 +718,9 @@ Partial Public NotInheritable Class GSTwoSurvSM
          For _pointRank = 1 To _marginLeft
             For _columnCount = 1 To _breakParams.NumBreaks
                For _tableRows = _columnCount + 1 To _breakParams.NumBreaks
-                  _callMode = 1
-                  _selectedRow = 2
-                  CollectTwoSurvivalStage(_looks, _levelCount, _spacing, _factorsF(1).Var.VarNo, _factorsG(1).Var.VarNo, _columnCount, _tableRows, _breakParams, _factorsA, _gridCells, _breakParmAlt, _factorsB, _gridValues, _callMode, _selectedRow, _stageTimes(_levelCount), _survivalEstimates(_levelCount), _hazardEstimates(_levelCount))
+                  _censoredLevel = 1
+                  _eventLevel = 2
+                  CollectTwoSurvivalStage(_looks, _levelCount, _spacing, _factorsF(1).Var.VarNo, _factorsG(1).Var.VarNo, _columnCount, _tableRows, _breakParams, _factorsA, _gridCells, _breakParmAlt, _factorsB, _gridValues, _censoredLevel, _eventLevel, _stageTimes(_levelCount), _survivalEstimates(_levelCount), _hazardEstimates(_levelCount))
                   If _looks(_levelCount).M1.N < 1 Then
                      _resultText = StringTable.ReadString(1138526) & _levelCount.ToString()
                      GoTo ExitWithErrorJ0

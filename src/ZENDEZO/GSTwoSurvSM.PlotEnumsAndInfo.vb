@@ -2,7 +2,7 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class GSTwoSurvSM
 
     ''' <summary>Set to 1 before each break pair's sample sizes.</summary>
-    Private _callMode As Integer
+    Private _censoredLevel As Integer
 
     ''' <summary>
     ''' The plot settings the group sequential charts pass, with the values the sibling procedures

@@ -45,7 +45,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
     Private _gridValues As Object(,)
     Private _pageIndex As Integer
     Private _pageOffset As Integer
-    Private _selectedRow As Integer
+    Private _eventLevel As Integer
     Private _lowerLimit As Double
     Private _upperLimit As Double
     Private _designLabel As String
