@@ -371,11 +371,11 @@ Partial Public NotInheritable Class GSOneMeanT
         On Error GoTo ErrorHandler
         Cursor.Current = Cursors.WaitCursor
         GlobalSettings.UpdateErrorCode = 0
-        ' The flags are combined with a bitwise Or, so the variance is read and checked when any
+        ' The flags are combined with a bitwise Or, so the seed is read and checked when any
         ' one of them is nonzero.
         If (ShowInformationRates Or ShowFirstInformation Or ShowMultiInformation) <> 0 Then
-            Variance = SpecialFunctions.ToDouble2(Panels(39).V(0))
-            Call TextBuilder.CheckVariance(Variance, IsEnabled, UserName)
+            RandomSeed = SpecialFunctions.ToDouble2(Panels(39).V(0))
+            Call TextBuilder.CheckVariance(RandomSeed, SeedWasGenerated, UserName)
             If UserName <> "" Then GoTo ShowError
         End If
         Call InitializeReport()

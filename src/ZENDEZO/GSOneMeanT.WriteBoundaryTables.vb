@@ -179,7 +179,7 @@ Partial Public NotInheritable Class GSOneMeanT
 						' current look.
 						AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(Stage).Del(l).Delta, StringTable.ReadString(181898)), 0, Report)
 						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(Column4Index, CStr(0)), 0, Report, 3)
-						AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(Variance, IsEnabled, StringTable.ReadString(532631)), 0, Report, 3)
+						AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, Report, 3)
 						PlotFrameLayout.AddBindingRules(_looks(0), Report)
 						PlotFrameLayout.WriteDesignNotes(Direction, _looks(0), Report)
 						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1118624), 0, _looks(0).AltHypoStr, 0, Report, 3)

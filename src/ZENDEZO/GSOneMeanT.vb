@@ -466,9 +466,9 @@ Namespace ZENDEZO
 		''' Variance is held apart from Sigma and StdDev. With Sigma 2, Variance is 4 only if it is
 		''' assigned that value.
 		''' </summary>
-		Private Variance As Double
+		Private RandomSeed As Double
 
-		Private IsEnabled As Boolean
+		Private SeedWasGenerated As Boolean
 
 		''' <summary>
 		''' The constructor sets nothing, so every field keeps its default until other code assigns

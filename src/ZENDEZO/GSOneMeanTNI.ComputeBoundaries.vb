@@ -228,7 +228,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
                         ' in each Select Case arm.
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(P).Del(Del).Delta, StringTable.ReadString(181898)), 0, _reportContext)
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_markerSize, "0"), 0, _reportContext, 3)
-                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_confidenceLevel, _isComplete, StringTable.ReadString(532631)), 0, _reportContext, 3)
+                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, _reportContext, 3)
                         PlotFrameLayout.AddBindingRules(_looks(0), _reportContext)
                         PlotFrameLayout.WriteDesignNotes(_fontSize, _looks(0), _reportContext)
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1118624), 0, _looks(0).AltHypoStr, 0, _reportContext, 3)

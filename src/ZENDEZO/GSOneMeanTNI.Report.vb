@@ -358,11 +358,11 @@ Partial Public NotInheritable Class GSOneMeanTNI
 			On Error GoTo ErrHand
 			System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 			GlobalSettings.UpdateErrorCode = 0
-			' The options are combined with a bitwise Or, so the level is checked whenever any of
+			' The options are combined with a bitwise Or, so the seed is checked whenever any of
 			' them is nonzero.
 			If EnableOption10 Or FirstGroupCountH Or LoopOption11 Then
-				_confidenceLevel = SpecialFunctions.ToDouble2(PanelObjects(39).V(0))
-				TextBuilder.CheckLevel(_confidenceLevel, _isComplete, _authorName)
+				_randomSeed = SpecialFunctions.ToDouble2(PanelObjects(39).V(0))
+				TextBuilder.CheckLevel(_randomSeed, _seedWasGenerated, _authorName)
 				If _authorName <> "" Then
 					GoTo ShowErrMsg
 				End If

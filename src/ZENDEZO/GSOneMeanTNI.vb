@@ -245,11 +245,11 @@ Partial Public NotInheritable Class GSOneMeanTNI
     Private _sortIndex As Integer
     Private LineOneSuffix As String
     Private _interactionFactors() As Reporting.Factors.FactorType
-    Private _confidenceLevel As Double
+    Private _randomSeed As Double
     ''' <summary>
     ''' This Boolean starts False because the constructor does not set it.
     ''' </summary>
-    Private _isComplete As Boolean
+    Private _seedWasGenerated As Boolean
 
     ''' <summary>
     ''' The constructor is empty, so every field keeps its .NET default: numbers 0, Booleans False,

@@ -369,11 +369,11 @@ Partial Public NotInheritable Class GSOneMeanTSM
 			System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 			GlobalSettings.UpdateErrorCode = 0
 			' Or on Integers is bitwise, so the test is nonzero when any of the three crossing
-			' flags is set. A rejected alpha comes back as a message in ExportName and ends the
+			' flags is set. A rejected seed comes back as a message in ExportName and ends the
 			' run.
 			If (_showCrossing Or _showCrossingSummary Or _showCrossingRepeat) <> 0 Then
-				AlphaLevel = SpecialFunctions.ToDouble2(PanelObjects(39).V(0))
-				TextBuilder.CheckAlphaLevel(AlphaLevel, IsComplete, ExportName)
+				RandomSeed = SpecialFunctions.ToDouble2(PanelObjects(39).V(0))
+				TextBuilder.CheckAlphaLevel(RandomSeed, SeedWasGenerated, ExportName)
 				If ExportName <> "" Then
 					GoTo ErrorExit
 				End If

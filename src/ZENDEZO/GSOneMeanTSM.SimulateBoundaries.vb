@@ -193,7 +193,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 						HeaderFlag = 1
 						AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(look).Del(dd).Delta, StringTable.ReadString(181898)), 0, _output)
 						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(GridOffset, CStr(0)), 0, _output, 3)
-						AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(AlphaLevel, IsComplete, StringTable.ReadString(532631)), 0, _output, 3)
+						AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, _output, 3)
 						PlotFrameLayout.AddBindingRules(_looks(0), _output)
 						PlotFrameLayout.WriteDesignNotes(ColorIndex, _looks(0), _output)
 						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1118624), 0, _looks(0).AltHypoStr, 0, _output, 3)

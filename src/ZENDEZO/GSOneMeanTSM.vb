@@ -251,10 +251,10 @@ Partial Public NotInheritable Class GSOneMeanTSM
 	Private CacheCount As Integer
 	Private _line1bText As String
 	Private ResponseFactors() As Reporting.Factors.FactorType
-	Private AlphaLevel As Double
+	Private RandomSeed As Double
 	''' <summary>
 	''' Starts False until set.
 	''' </summary>
-	Private IsComplete As Boolean
+	Private SeedWasGenerated As Boolean
 End Class
 End Namespace

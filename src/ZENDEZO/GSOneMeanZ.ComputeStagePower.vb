@@ -179,7 +179,7 @@ Partial Public NotInheritable Class GSOneMeanZ
                         HeaderFlag = 1
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(d).Del(DelNum).Delta, StringTable.ReadString(181898)), 0, _report)
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(LegendPosition, "0"), 0, _report, 3)
-                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(Variance, IsModified, StringTable.ReadString(532631)), 0, _report, 3)
+                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, _report, 3)
                         PlotFrameLayout.AddBindingRules(_looks(0), _report)
                         PlotFrameLayout.WriteDesignNotes(SelectedColumn, _looks(0), _report)
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1118624), 0, _looks(0).AltHypoStr, 0, _report, 3)

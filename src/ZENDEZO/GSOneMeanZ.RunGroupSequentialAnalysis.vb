@@ -352,12 +352,12 @@ Partial Public NotInheritable Class GSOneMeanZ
         On Error GoTo ErrorHandler
         Cursor.Current = Cursors.WaitCursor
         GlobalSettings.UpdateErrorCode = 0
-        ' Or is applied bitwise to the integer flags, so any nonzero flag triggers the variance
+        ' Or is applied bitwise to the integer flags, so any nonzero flag triggers the seed
         ' read and check. These flags are read only when item 17, 18 or 19 is set. Otherwise they
         ' keep the value they held before this call.
         If (_hasOptionNine Or _hasTitleOptionSeven Or _hasLoopOptionTen) <> 0 Then
-            Variance = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
-            TextBuilder.ValidateVariance(Variance, IsModified, SourceFileName)
+            RandomSeed = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
+            TextBuilder.ValidateVariance(RandomSeed, SeedWasGenerated, SourceFileName)
             If SourceFileName <> "" Then
                 GoTo FatalError
             End If

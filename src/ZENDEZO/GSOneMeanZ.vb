@@ -227,11 +227,11 @@ Partial Public NotInheritable Class GSOneMeanZ
    Private RevisionNumber As Integer
    Private _lineOneBText As String
    Private DerivedFactors As Factors.FactorType()
-   Private Variance As Double
+   Private RandomSeed As Double
    ''' <summary>
    ''' This flag starts as False for every new instance.
    ''' </summary>
-   Private IsModified As Boolean
+   Private SeedWasGenerated As Boolean
 #End Region
 
 End Class

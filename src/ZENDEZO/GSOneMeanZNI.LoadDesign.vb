@@ -687,11 +687,11 @@ Partial Public NotInheritable Class GSOneMeanZNI
             On Error GoTo C_Error
             System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
             GlobalSettings.UpdateErrorCode = 0
-            ' Ratio from panel 39 is checked only when one of these rows is shown. GSAuto writes
+            ' The seed from panel 39 is checked only when one of these rows is shown. GSAuto writes
             ' any message into Description, and that ends the run.
             If (_showProbabilityRows Or _showTitleProbabilityRows Or _showBodyRatioRows) Then
-                Ratio = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
-                TextBuilder.GSAuto(Ratio, IsValid, Description)
+                RandomSeed = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
+                TextBuilder.GSAuto(RandomSeed, SeedWasGenerated, Description)
                 If Description <> "" Then
                     GoTo Donecalc
                 End If

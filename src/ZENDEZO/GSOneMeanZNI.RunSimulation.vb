@@ -213,7 +213,7 @@ Namespace ZENDEZO
                             HeaderShown = 1
                             AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(Looks(D).Del(K).Delta, StringTable.ReadString(181898)), 0, ReportSink)
                             AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(Right, 0), 0, ReportSink, 3)
-                            AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(Ratio, IsValid, StringTable.ReadString(532631)), 0, ReportSink, 3)
+                            AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, ReportSink, 3)
                             PlotFrameLayout.AddBindingRules(Looks(0), ReportSink)
                             PlotFrameLayout.WriteDesignNotes(Version, Looks(0), ReportSink)
                             AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1118624), 0, Looks(0).AltHypoStr, 0, ReportSink, 3)

@@ -241,8 +241,8 @@ Partial Public NotInheritable Class GSOneMeanZNI
     Private Serial As Integer
     Private _headerLine2 As String
     Private Groups() As Factors.FactorType
-    Private Ratio As Double
-    Private IsValid As Boolean
+    Private RandomSeed As Double
+    Private SeedWasGenerated As Boolean
 
 #End Region
 

@@ -372,8 +372,8 @@ Namespace ZENDEZO
             GlobalSettings.UpdateErrorCode = 0
 
             If (_enableNinthStage Or _topStageSeven Or _bottomStageTen) <> 0 Then
-                PowerResult = SpecialFunctions.ToDouble2(_panelItems(39).V(0))
-                TextBuilder.ValidatePowerInput(PowerResult, IsCalculated, CultureName)
+                RandomSeed = SpecialFunctions.ToDouble2(_panelItems(39).V(0))
+                TextBuilder.ValidatePowerInput(RandomSeed, SeedWasGenerated, CultureName)
                 ' Validation that sets CultureName ends the run the same way.
                 If CultureName <> "" Then GoTo L4
             End If

@@ -208,7 +208,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
                         count = 1
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(Looks(d).Del(k).Delta, StringTable.ReadString(181898)), 0, Cursor)
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(ToleranceDigits, 0), 0, Cursor, 3)
-                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(PowerResult, IsCalculated, StringTable.ReadString(532631)), 0, Cursor, 3)
+                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, Cursor, 3)
                         PlotFrameLayout.AddBindingRules(Looks(0), Cursor)
                         PlotFrameLayout.WriteDesignNotes(ValueTypeIndex, Looks(0), Cursor)
 

@@ -233,11 +233,11 @@ Partial Public NotInheritable Class GSOneMeanZSM
     Private CurrentIndex As Integer
     Private _line1Text As String
     Private SecondaryLevels() As Reporting.Factors.FactorType
-    Private PowerResult As Double
+    Private RandomSeed As Double
     ''' <summary>
     ''' This flag is False on every new instance until something sets it.
     ''' </summary>
-    Private IsCalculated As Boolean
+    Private SeedWasGenerated As Boolean
 #End Region
 
 End Class

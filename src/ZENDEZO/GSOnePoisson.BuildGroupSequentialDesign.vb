@@ -367,10 +367,10 @@ Namespace ZENDEZO
             ' Every exit path resets the cursor to Default.
             Cursor.Current = Cursors.WaitCursor
             GlobalSettings.UpdateErrorCode = 0
-            ' Or on Integer flags is bitwise, so any non-zero flag triggers the sample size check.
+            ' Or on Integer flags is bitwise, so any non-zero flag triggers the seed check.
             If (_hasFlagI Or _hasFlagP Or _hasFlagZ) <> 0 Then
-                Epsilon = SpecialFunctions.ToDouble2(PanelObjects(39).V(0))
-                Call TextBuilder.ValidateSampleSize(Epsilon, IsConverged, SuffixText)
+                RandomSeed = SpecialFunctions.ToDouble2(PanelObjects(39).V(0))
+                Call TextBuilder.ValidateSampleSize(RandomSeed, SeedWasGenerated, SuffixText)
                 If SuffixText <> "" Then GoTo UnloadAndLeaveSub
             End If
             Call InitializeOutputs()

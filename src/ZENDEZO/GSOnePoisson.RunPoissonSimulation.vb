@@ -151,7 +151,7 @@ a200:
 						flag = 1
 						AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(Looks(i).Del(r).Delta, StringTable.ReadString(181898)), 0, Report)
 						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(EndColumn, 0), 0, Report, 3)
-						AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(Epsilon, IsConverged, StringTable.ReadString(532631)), 0, Report, 3)
+						AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, Report, 3)
 						PlotFrameLayout.AddBindingRules(Looks(0), Report)
 						PlotFrameLayout.WriteDesignNotes(Width, Looks(0), Report)
 

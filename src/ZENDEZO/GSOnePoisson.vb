@@ -355,14 +355,14 @@ Partial Public NotInheritable Class GSOnePoisson
     ''' </summary>
     Private AllFactors() As Reporting.Factors.FactorType                 'ger factor list
     ''' <summary>
-    ''' Starts at 0 like the other Double fields. A comparison against a tolerance of 0 only passes
-    ''' when the two values are exactly equal.
+    ''' Starts at 0 like the other Double fields until the run reads the seed from panel item
+    ''' 39.
     ''' </summary>
-    Private Epsilon As Double                  'used for the  information summartystattable .. missing score limit for chart
+    Private RandomSeed As Double
     ''' <summary>
-    ''' Starts as False until set, so reading it before any run reports no convergence.
+    ''' Starts as False until set.
     ''' </summary>
-    Private IsConverged As Boolean                 'used for power analyses to send these to Progress of Validation to report progress
+    Private SeedWasGenerated As Boolean
 
 End Class
 End Namespace

@@ -417,10 +417,10 @@ Partial Public NotInheritable Class GSOnePoissonNI
 		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 		GlobalSettings.UpdateErrorCode = 0
 		' Or on these settings is bitwise, so any nonzero output flag triggers validation of the
-		' scale from panel 39.
+		' seed from panel 39.
 		If _emitBoundaryH Or _topCountG Or _bodyCountJ Then
-			ExtraScale = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
-			TextBuilder.ValidateMaximum(ExtraScale, IsEnabled, ImportName)
+			RandomSeed = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
+			TextBuilder.ValidateMaximum(RandomSeed, SeedWasGenerated, ImportName)
 
 			If ImportName <> "" Then
 				GoTo TDError_Renamed

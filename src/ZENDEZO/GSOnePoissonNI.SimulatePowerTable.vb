@@ -168,7 +168,7 @@ Namespace ZENDEZO
                             RowOut = 1
                             AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(GS).Del(i).Delta, StringTable.ReadString(181898)), 0, _report)
                             AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(GridCount, 0), 0, _report, 3)
-                            AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(ExtraScale, IsEnabled, StringTable.ReadString(532631)), 0, _report, 3)
+                            AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, _report, 3)
                             PlotFrameLayout.AddBindingRules(_looks(0), _report)
                             PlotFrameLayout.WriteDesignNotes(Index, _looks(0), _report)
                             AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1118624), 0, _looks(0).AltHypoStr, 0, _report, 3)

@@ -47,8 +47,8 @@ Partial Public NotInheritable Class GSOnePoissonNI
    Private CurrentBreakParameter As Reporting.Reporting2.BreakParmType
    Private CurrentFactors As Reporting.Factors.FactorType()
    Private CurrentTableData As Object(,)
-   Private IsEnabled As Boolean
-   Private ExtraScale As Double
+   Private SeedWasGenerated As Boolean
+   Private RandomSeed As Double
    Private ExtraFactorList As Reporting.Factors.FactorType()
    Private _line1bText As String
    Private ExtraIndex As Integer

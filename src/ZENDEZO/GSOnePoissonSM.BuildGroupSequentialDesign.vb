@@ -420,8 +420,8 @@ Partial Public NotInheritable Class GSOnePoissonSM
             ' With Option Strict Off these flags are combined bitwise, so any nonzero flag
             ' triggers the check. A message left in _investigatorName ends the run.
             If _showNinthMarker Or _showTopGroupG Or _showSectionGroupJ Then
-                _variance = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
-                TextBuilder.ValidateValue(_variance, _isEnabled, _investigatorName)
+                _randomSeed = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
+                TextBuilder.ValidateValue(_randomSeed, _seedWasGenerated, _investigatorName)
                 If _investigatorName <> "" Then
                     GoTo FatalErr
                 End If

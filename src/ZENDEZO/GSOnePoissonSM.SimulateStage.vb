@@ -146,7 +146,7 @@ Partial Public NotInheritable Class GSOnePoissonSM
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_lookTypes(curLook).Del(delIdx).Delta, StringTable.ReadString(181898)), 0, _heReport)
 
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_pageWidth, 0), 0, _heReport, 3)
-                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_variance, _isEnabled, StringTable.ReadString(532631)), 0, _heReport, 3)
+                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, _heReport, 3)
                         PlotFrameLayout.AddBindingRules(_lookTypes(0), _heReport)
                         PlotFrameLayout.WriteDesignNotes(_seedValue, _lookTypes(0), _heReport)
                         'Alternative Hypothesis

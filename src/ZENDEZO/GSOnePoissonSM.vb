@@ -106,7 +106,6 @@ Namespace ZENDEZO
         Dim _datasetName As String
         Dim _modelFormula As String
         Dim _resultLabel As String
-        Dim _randomSeed As Integer
         ''' <summary>
         ''' This Double starts at 0.0, so until it is set a missing-value marker cannot be told
         ''' apart from a real zero.
@@ -255,10 +254,10 @@ Namespace ZENDEZO
         Dim _resultCode As Integer
         Dim _breakCaption As String
         Dim _randomFactors() As Reporting.Factors.FactorType
-        Dim _variance As Double
+        Dim _randomSeed As Double
         ''' <summary>
         ''' This starts as False until it is assigned.
         ''' </summary>
-        Dim _isEnabled As Boolean
+        Dim _seedWasGenerated As Boolean
     End Class
 End Namespace

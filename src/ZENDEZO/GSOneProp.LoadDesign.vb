@@ -356,10 +356,10 @@ Partial Public NotInheritable Class GSOneProp
 			System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
 			GlobalSettings.UpdateErrorCode = 0
 			' This is a bitwise Or of the three flags, nonzero if any of them is set. Only then is
-			' the extra scale range-checked.
+			' the seed range-checked.
 			If (_includeMaps Or _frontMapFlag Or _repeatAppendix) <> 0 Then
-				ExtraScale = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
-				TextBuilder.CheckRange(ExtraScale, IsEnabled, FileNameText)
+				RandomSeed = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
+				TextBuilder.CheckRange(RandomSeed, SeedWasGenerated, FileNameText)
 				If FileNameText <> "" Then
 					GoTo BadInput
 				End If

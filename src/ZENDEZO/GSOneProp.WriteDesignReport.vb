@@ -115,7 +115,7 @@ Namespace ZENDEZO
                             headerDone = 1
                             AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(lookNo).Del(iDel).Delta, StringTable.ReadString(181898)), 0, Buffer)
                             AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(MarginTop, 0), 0, Buffer, 3)
-                            AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(ExtraScale, IsEnabled, StringTable.ReadString(532631)), 0, Buffer, 3)
+                            AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, Buffer, 3)
                             PlotFrameLayout.AddBindingRules(_looks(0), Buffer)
                             PlotFrameLayout.WriteDesignNotes(ColumnIndex, _looks(0), Buffer)
                             AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1118624), 0, _looks(0).AltHypoStr, 0, Buffer, 3)

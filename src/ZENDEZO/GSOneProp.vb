@@ -270,10 +270,10 @@ Partial Public NotInheritable Class GSOneProp
     Private ExtraIndex As Integer
     Private _secondLineText As String
     Private ExtraFactors() As Factors.FactorType
-    Private ExtraScale As Double
+    Private RandomSeed As Double
     ''' <summary>
-    ''' IsEnabled starts False until it is set.
+    ''' SeedWasGenerated starts False until it is set.
     ''' </summary>
-    Private IsEnabled As Boolean
+    Private SeedWasGenerated As Boolean
 End Class
 End Namespace

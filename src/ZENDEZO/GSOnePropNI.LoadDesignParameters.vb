@@ -431,11 +431,11 @@ Namespace ZENDEZO
 			' reported.
 			GlobalSettings.UpdateErrorCode = 0
 
-			' The fraction is validated only when one of the three unequal-proportion options is
+			' The seed is validated only when one of the three unequal-proportion options is
 			' on. A failed check leaves its message in HelpTopic and the run stops.
 			If ShowSectionH <> 0 Or TopTitleOptionF <> 0 Or RepeatOptionI <> 0 Then
-				Fraction = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
-				TextBuilder.ValidateProportion(Fraction, IsEnabled, HelpTopic)
+				RandomSeed = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
+				TextBuilder.ValidateProportion(RandomSeed, SeedWasGenerated, HelpTopic)
 				If Not HelpTopic = "" Then GoTo LabelLast
 			End If
 

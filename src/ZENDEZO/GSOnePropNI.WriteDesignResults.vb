@@ -164,7 +164,7 @@ Namespace ZENDEZO
                             ' Index is the number of replicates behind every proportion in the
                             ' table.
                             AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(Index, 0), 0, Output, 3)
-                            AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(Fraction, IsEnabled, StringTable.ReadString(532631)), 0, Output, 3)
+                            AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, Output, 3)
                             PlotFrameLayout.AddBindingRules(_looks(0), Output)
                             PlotFrameLayout.WriteDesignNotes(TickCount, _looks(0), Output)
                             AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1118624), 0, _looks(0).AltHypoStr, 0, Output, 3)

@@ -246,8 +246,8 @@ Partial Public NotInheritable Class GSOnePropNI
 	Private Position As Integer
 	Private BreakLine1bText As String
 	Private ExtraFactors() As Reporting.Factors.FactorType
-	Private Fraction As Double
-	Private IsEnabled As Boolean
+	Private RandomSeed As Double
+	Private SeedWasGenerated As Boolean
 
 End Class
 End Namespace

@@ -366,10 +366,10 @@ Partial Public NotInheritable Class GSOnePropSM
         On Error GoTo L3
         Cursor.Current = Cursors.WaitCursor
         Reporting.GlobalSettings.UpdateErrorCode = 0
-        ' The flags are combined bitwise, so the scale is checked when any time display is on.
+        ' The flags are combined bitwise, so the seed is checked when any time display is on.
         If (_showTimes Or _topTimeFlag Or _bottomTimeFlag) <> 0 Then
-            ResponseScale = Reporting.SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
-            Reporting.TextBuilder.CheckScaleValue(ResponseScale, IsEnabled, MarkerStyle)
+            RandomSeed = Reporting.SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
+            Reporting.TextBuilder.CheckScaleValue(RandomSeed, SeedWasGenerated, MarkerStyle)
             If MarkerStyle <> "" Then
                 GoTo L4
             End If

@@ -197,7 +197,7 @@ Partial Public NotInheritable Class GSOnePropSM
 
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(StartIter).Del(DelNo).Delta, StringTable.ReadString(181898)), 0, _outputBuffer)
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(StartIndex, 0), 0, _outputBuffer, 3)
-                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(ResponseScale, IsEnabled, StringTable.ReadString(532631)), 0, _outputBuffer, 3)
+                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, _outputBuffer, 3)
                         PlotFrameLayout.AddBindingRules(_looks(0), _outputBuffer)
                         PlotFrameLayout.WriteDesignNotes(Precision, _looks(0), _outputBuffer)
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1118624), 0, _looks(0).AltHypoStr, 0, _outputBuffer, 3)

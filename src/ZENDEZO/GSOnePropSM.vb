@@ -280,12 +280,12 @@ Private ResponseFactors() As Reporting.Factors.FactorType
 
 '********** Vars to make the code easier to port from RENLEVO *************
 
-Private ResponseScale As Double
+Private RandomSeed As Double
 
 ''' <summary>
 ''' Starts as False until set.
 ''' </summary>
-Private IsEnabled As Boolean      'used by GSOutput
+Private SeedWasGenerated As Boolean      'used by GSOutput
 
 End Class
 End Namespace

@@ -305,7 +305,7 @@ Partial Public NotInheritable Class GSOneSurv
 
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(Looks(DosesDone).Del(M).Delta, StringTable.ReadString(181898)), 0, Output)
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_pageCount, "0"), 0, Output, 3)
-                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_doubleValueThree, _isEnabled, StringTable.ReadString(532631)), 0, Output, 3)
+                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, Output, 3)
 
                         ' The count of replicates whose statistic was missing is added up over all
                         ' remaining looks. The per-look breakdown prints only when at least one
@@ -1538,7 +1538,7 @@ Partial Public NotInheritable Class GSOneSurv
 
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1132646) & ListSamples.FormatNumberValue(Looks(DosesDone).Del(M).Delta, StringTable.ReadString(181898)), 0, Output)
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_pageCount, "0"), 0, Output, 3)
-                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_doubleValueThree, _isEnabled, StringTable.ReadString(532631)), 0, Output, 3)
+                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, Output, 3)
 
                         If M = 2 Then
 

@@ -406,8 +406,8 @@ Partial Public NotInheritable Class GSOneSurv
 
         ' These are integer flags, so Or is nonzero when any one of them is set.
         If (IncludeCurve Or ShowPartOneCurve Or ShowPartTwoCurve) <> 0 Then
-            _doubleValueThree = SpecialFunctions.ToDouble2(PanelObjects(39).V(0))
-            TextBuilder.CheckValue(_doubleValueThree, _isEnabled, _watermarkText)
+            _randomSeed = SpecialFunctions.ToDouble2(PanelObjects(39).V(0))
+            TextBuilder.CheckValue(_randomSeed, _seedWasGenerated, _watermarkText)
             If _watermarkText <> "" Then GoTo L4
         End If
 

@@ -273,11 +273,11 @@ Partial Public NotInheritable Class GSOneSurv
     Private _factorArrayThree() As Reporting.Factors.FactorType
     Private TitlePrefix As String
     Private TitleSuffix As String
-    Private _doubleValueThree As Double
+    Private _randomSeed As Double
     ''' <summary>
     ''' Starts as False until something assigns it.
     ''' </summary>
-    Private _isEnabled As Boolean
+    Private _seedWasGenerated As Boolean
 
 #End Region
 

@@ -247,11 +247,11 @@ Partial Public NotInheritable Class GSOneSurvNI
         Cursor.Current = Cursors.WaitCursor
         GlobalSettings.UpdateErrorCode = 0
 
-        ' The three flags are combined with a bitwise Or, so the variance is read and checked when
+        ' The three flags are combined with a bitwise Or, so the seed is read and checked when
         ' any of them is nonzero.
         If (HasDetailTable Or HasTrendSection Or HasIntervalSummary) <> 0 Then
-            _varianceValue = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
-            Call TextBuilder.ValidateValue(_varianceValue, _isEnabled, _fontFamily)
+            _randomSeed = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
+            Call TextBuilder.ValidateValue(_randomSeed, _seedWasGenerated, _fontFamily)
             If _fontFamily <> "" Then GoTo ErrorHandler
         End If
 

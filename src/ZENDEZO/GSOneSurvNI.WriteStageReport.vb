@@ -225,7 +225,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                         headerDone = 1
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(Looks(look).Del(jDel).Delta, StringTable.ReadString(181898)), 0, Header)
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_hiddenRows, 0), 0, Header, 3)
-                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_varianceValue, _isEnabled, StringTable.ReadString(532631)), 0, Header, 3)
+                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, Header, 3)
                         ' Failed statistic counts are summed over the remaining looks. A failure
                         ' section is added to the heading only when at least one failure occurred.
                         totalFails = 0
@@ -1074,7 +1074,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                         headerDone = 1
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1132646) & ListSamples.FormatNumberValue(Looks(look).Del(jDel).Delta, StringTable.ReadString(181898)), 0, Header)
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_hiddenRows, 0), 0, Header, 3)
-                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_varianceValue, _isEnabled, StringTable.ReadString(532631)), 0, Header, 3)
+                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, Header, 3)
                         If jDel = 2 Then
                             If look > 0 Then
                                 AutoReportModule.AppendFormattedNumber(StringTable.ReadString(815770), 0, ListSamples.FormatNumberValue(Looks(look).M1.Mean, StringTable.ReadString(181898)), 0, Header, 3)

@@ -280,10 +280,10 @@ Partial Public NotInheritable Class GSOneSurvNI
 	Private _summaryFactors() As Reporting.Factors.FactorType
 	Private TitlePrefix As String
 	Private TitleSuffix As String
-	Private _varianceValue As Double
+	Private _randomSeed As Double
 	''' <summary>
 	''' Starts False until assigned.
 	''' </summary>
-	Private _isEnabled As Boolean
+	Private _seedWasGenerated As Boolean
 End Class
 End Namespace

@@ -429,8 +429,8 @@ Partial Public NotInheritable Class GSOneSurvSM
             ' Or on integers is bitwise here, so the result is nonzero when any of the three
             ' settings is nonzero.
             If (_enableSampleSizePlot Or _topBetaCount Or _loopSampleSizeCount) <> 0 Then
-                _constantValue = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
-                TextBuilder.ValidateConstant(_constantValue, _isEnabled, _separatorText)
+                _randomSeed = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
+                TextBuilder.ValidateConstant(_randomSeed, _seedWasGenerated, _separatorText)
                 If _separatorText <> "" Then
                     GoTo ShowErr
                 End If

@@ -266,7 +266,7 @@ Partial Public NotInheritable Class GSOneSurvSM
 
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(Looks(DelNum).Del(Del2).Delta, StringTable.ReadString(181898)), 0, _reportState)
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_gridCount, "0"), 0, _reportState, 3)
-                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_constantValue, _isEnabled, StringTable.ReadString(532631)), 0, _reportState, 3)
+                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, _reportState, 3)
 
                         ' Sum of failures across the remaining looks of this effect; any failure
                         ' adds a note listing the count per look.
@@ -1120,7 +1120,7 @@ Partial Public NotInheritable Class GSOneSurvSM
 
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1132646) & ListSamples.FormatNumberValue(Looks(DelNum).Del(Del2).Delta, StringTable.ReadString(181898)), 0, _reportState)
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_gridCount, "0"), 0, _reportState, 3)
-                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_constantValue, _isEnabled, StringTable.ReadString(532631)), 0, _reportState, 3)
+                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, _reportState, 3)
 
                         If Del2 = 2 Then
                             If DelNum > 0 Then

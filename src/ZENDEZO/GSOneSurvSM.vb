@@ -351,10 +351,10 @@ Partial Public NotInheritable Class GSOneSurvSM
         Private _factorLevels() As Reporting.Factors.FactorType
         Private _titlePrefix As String
         Private _titleSuffix As String
-        Private _constantValue As Double
+        Private _randomSeed As Double
         ''' <summary>
         ''' This starts False until something sets it.
         ''' </summary>
-        Private _isEnabled As Boolean
+        Private _seedWasGenerated As Boolean
     End Class 'GSOneSurvSM
 End Namespace

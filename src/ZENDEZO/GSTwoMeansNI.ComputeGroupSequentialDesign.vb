@@ -526,12 +526,12 @@ Namespace ZENDEZO
 
             ' Check for common errors in input parameters
             Reporting.GlobalSettings.UpdateErrorCode = 0
-            ' The final estimate is only read and checked when the risk table, cover letter or
+            ' The seed is only read and checked when the risk table, cover letter or
             ' interim summary is on. Those three flags are only refreshed from the panel when a
             ' delta box is set.
             If _includeRiskTable Or _showCoverLetter Or _showInterimSummary Then
-                _finalEstimate = Reporting.SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
-                Call Reporting.TextBuilder.CheckLookValue(_finalEstimate, _isCompleted, _prefixText)
+                _randomSeed = Reporting.SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
+                Call Reporting.TextBuilder.CheckLookValue(_randomSeed, _seedWasGenerated, _prefixText)
                 If _prefixText <> "" Then GoTo L4
             End If
 

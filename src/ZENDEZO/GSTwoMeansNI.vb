@@ -169,12 +169,12 @@ Partial Public NotInheritable Class GSTwoMeansNI
     Private _allFactors() As FactorType
 
 
-    Private _finalEstimate As Double
+    Private _randomSeed As Double
 
     ''' <summary>
     ''' This starts as False until something assigns it.
     ''' </summary>
-    Private _isCompleted As Boolean
+    Private _seedWasGenerated As Boolean
 
 #End Region
 

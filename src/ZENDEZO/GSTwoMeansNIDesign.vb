@@ -259,7 +259,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
 
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(currentLook).Del(dpos).Delta, StringTable.ReadString(181898)), 0, _report)
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_rowSpacing, 0), 0, _report, 3)
-                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_finalEstimate, _isCompleted, StringTable.ReadString(532631)), 0, _report, 3)
+                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, _report, 3)
                         PlotFrameLayout.AddBindingRules(_looks(0), _report)
                         PlotFrameLayout.WriteDesignNotes(_tickCount, _looks(0), _report)
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1118624), 0, _looks(0).AltHypoStr, 0, _report, 3)

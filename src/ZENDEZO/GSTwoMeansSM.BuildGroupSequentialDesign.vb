@@ -392,12 +392,12 @@ Partial Public NotInheritable Class GSTwoMeansSM
 
         GlobalSettings.UpdateErrorCode = 0
 
-        ' The Or is bitwise on the three values. The proportion is read and validated only if at
+        ' The Or is bitwise on the three values. The seed is read and validated only if at
         ' least one of the three is non-zero.
         If (_enableSectionNine Or _topBlockSeven Or _loopBlockTen) <> 0 Then
 
-            _proportionValue = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
-            Call TextBuilder.ValidateProportion(_proportionValue, _isReady, _captionText)
+            _randomSeed = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
+            Call TextBuilder.ValidateProportion(_randomSeed, _seedWasGenerated, _captionText)
             If _captionText <> "" Then GoTo ErrMsgExit
 
         End If

@@ -208,7 +208,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
                         headerDone = 1
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(look).Del(delReport).Delta, StringTable.ReadString(181898)), 0, Report)
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_gridRows, 0), 0, Report, 3)
-                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_proportionValue, _isReady, StringTable.ReadString(532631)), 0, Report, 3)
+                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, Report, 3)
                         PlotFrameLayout.AddBindingRules(_looks(0), Report)
                         PlotFrameLayout.WriteDesignNotes(_tailMode, _looks(0), Report)
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1118624), 0, _looks(0).AltHypoStr, 0, Report, 3)

@@ -236,10 +236,10 @@ Partial Public NotInheritable Class GSTwoMeansSM
     Private _versionNumber As Integer
     Private _line1bText As String
     Private _factorsQuaternary() As Reporting.Factors.FactorType
-    Private _proportionValue As Double
+    Private _randomSeed As Double
     ''' <summary>
     ''' This is False after construction until code sets it.
     ''' </summary>
-    Private _isReady As Boolean
+    Private _seedWasGenerated As Boolean
 End Class
 End Namespace

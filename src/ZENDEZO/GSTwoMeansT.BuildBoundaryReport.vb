@@ -281,7 +281,7 @@ Namespace ZENDEZO
                             started = 1
                             AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(stage).Del(dd).Delta, StringTable.ReadString(181898)), 0, _report)
                             AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_gridRows, "0"), 0, _report, 3)
-                            AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_statisticValue, _isComplete, StringTable.ReadString(532631)), 0, _report, 3)
+                            AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, _report, 3)
                             PlotFrameLayout.AddBindingRules(_looks(0), _report)
                             PlotFrameLayout.WriteDesignNotes(_lowerLimit, _looks(0), _report)
                             AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1118624), 0, _looks(0).AltHypoStr, 0, _report, 3)

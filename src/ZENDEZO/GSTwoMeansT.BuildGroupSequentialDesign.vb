@@ -410,10 +410,10 @@ Partial Public NotInheritable Class GSTwoMeansT
 
         GlobalSettings.UpdateErrorCode = 0
         ' This is a bitwise Or of three integers, true when any of them is non-zero. Only then is
-        ' the statistic from panel 39 checked.
+        ' the seed from panel 39 checked.
         If (HasCurveOutput Or FinalCurveCount Or InterimRangeCount) <> 0 Then
-            _statisticValue = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
-            TextBuilder.CheckValue(_statisticValue, _isComplete, _labelPrefix)
+            _randomSeed = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
+            TextBuilder.CheckValue(_randomSeed, _seedWasGenerated, _labelPrefix)
             If _labelPrefix <> "" Then
                 GoTo BadEnd
             End If

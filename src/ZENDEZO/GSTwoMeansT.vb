@@ -238,11 +238,11 @@ Partial Public NotInheritable Class GSTwoMeansT
     Private _sequenceIndex As Integer
     Private SecondLineText As String
     Private _factorsCopy As Reporting.Factors.FactorType()
-    Private _statisticValue As Double
+    Private _randomSeed As Double
     ''' <summary>
     ''' Starts False, and nothing here sets it.
     ''' </summary>
-    Private _isComplete As Boolean
+    Private _seedWasGenerated As Boolean
 
     ''' <summary>
     ''' The constructor sets nothing, so every field keeps its type's default: 0 for numbers, False

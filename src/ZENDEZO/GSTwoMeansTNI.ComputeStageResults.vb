@@ -293,7 +293,7 @@ Namespace ZENDEZO
                             ' Shows the replicate count that every probability in this table is
                             ' divided by.
                             AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(Width, "0"), 0, _heType, 3)
-                            AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(Estimate, IsEnabled, StringTable.ReadString(532631)), 0, _heType, 3)
+                            AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, _heType, 3)
                             PlotFrameLayout.AddBindingRules(_looks(0), _heType)
                             PlotFrameLayout.WriteDesignNotes(Count, _looks(0), _heType)
                             AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1118624), 0, _looks(0).AltHypoStr, 0, _heType, 3)

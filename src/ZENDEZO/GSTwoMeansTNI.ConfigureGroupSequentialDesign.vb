@@ -350,11 +350,11 @@ Namespace ZENDEZO
 
 				GlobalSettings.UpdateErrorCode = 0
 
-				' The flags are Integers, so Or is bitwise. The estimate is validated when any one
+				' The flags are Integers, so Or is bitwise. The seed is validated when any one
 				' of them is nonzero.
 				If (_hasSummaryRow Or _hasSummaryTitle Or _hasDetailStage) <> 0 Then
-					Estimate = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
-					TextBuilder.ValidateEstimate(Estimate, IsEnabled, LegendText)
+					RandomSeed = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
+					TextBuilder.ValidateEstimate(RandomSeed, SeedWasGenerated, LegendText)
 					If LegendText <> "" Then
 						GoTo ShowMessage
 					End If

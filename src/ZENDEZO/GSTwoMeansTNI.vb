@@ -236,11 +236,11 @@ Partial Public NotInheritable Class GSTwoMeansTNI
     Dim Ordinal As Integer
     Dim _breakLabel As String
     Dim _factorData() As Reporting.Factors.FactorType
-    Dim Estimate As Double
+    Dim RandomSeed As Double
     ''' <summary>
-    ''' IsEnabled is False until something sets it.
+    ''' SeedWasGenerated is False until something sets it.
     ''' </summary>
-    Dim IsEnabled As Boolean
+    Dim SeedWasGenerated As Boolean
 #End Region
 
 End Class

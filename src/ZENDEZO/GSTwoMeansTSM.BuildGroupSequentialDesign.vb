@@ -338,12 +338,12 @@ Partial Public NotInheritable Class GSTwoMeansTSM
       On Error GoTo L3
       Cursor.Current = Cursors.WaitCursor
       GlobalSettings.UpdateErrorCode = 0
-      ' Or on these Integer flags is bitwise, so the p-value is read and checked when any of them
+      ' Or on these Integer flags is bitwise, so the seed is read and checked when any of them
       ' is non-zero. These flags are assigned above only when at least one of items 17 to 19 is
       ' non-zero; otherwise they keep their earlier values.
       If (_emitAcceptLabel Or _emitSecondaryH Or _emitTertiaryK) <> 0 Then
-         _pValue = SpecialFunctions.ToDouble2(PanelObjects(39).V(0))
-         TextBuilder.ValidateProbability(_pValue, _isResultAvailable, _valueLabel)
+         _randomSeed = SpecialFunctions.ToDouble2(PanelObjects(39).V(0))
+         TextBuilder.ValidateProbability(_randomSeed, _seedWasGenerated, _valueLabel)
          If _valueLabel <> "" Then GoTo L4
       End If
       ForceResults()

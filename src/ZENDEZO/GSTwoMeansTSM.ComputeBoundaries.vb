@@ -271,7 +271,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                         CountS1 = 1
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(Dsgn).Del(Del).Delta, StringTable.ReadString(181898)), 0, _sheet)
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_gridLineCount, CStr(0)), 0, _sheet, 3)
-                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_pValue, _isResultAvailable, StringTable.ReadString(532631)), 0, _sheet, 3)
+                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, _sheet, 3)
                         PlotFrameLayout.AddBindingRules(_looks(0), _sheet)
                         PlotFrameLayout.WriteDesignNotes(_plotWidth, _looks(0), _sheet)
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1118624), 0, _looks(0).AltHypoStr, 0, _sheet, 3)

@@ -367,11 +367,11 @@ Partial Public NotInheritable Class GSTwoPoissons
 
         GlobalSettings.UpdateErrorCode = 0
         ' These are integer flags combined with a bitwise Or, so any nonzero flag reads the
-        ' shrinkage value. _titleRowG and _altRowJ are refreshed only when one of the delta flags
+        ' seed. _titleRowG and _altRowJ are refreshed only when one of the delta flags
         ' is set.
         If _hasFinalAnalysis Or _titleRowG Or _altRowJ Then
-            Shrinkage = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
-            TextBuilder.ReadLamda(Shrinkage, IsReady, Keyword)
+            RandomSeed = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
+            TextBuilder.ReadLamda(RandomSeed, SeedWasGenerated, Keyword)
             If Keyword <> "" Then
                 GoTo ErrorHandler2
             End If

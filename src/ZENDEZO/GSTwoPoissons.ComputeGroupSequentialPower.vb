@@ -191,7 +191,7 @@ Namespace ZENDEZO
                             titleShown = 1
                             AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(StudyGroup).Del(del).Delta, StringTable.ReadString(181898)), 0, ReportSheet)
                             AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(Iterations, 0), 0, ReportSheet, 3)
-                            AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(Shrinkage, IsReady, StringTable.ReadString(532631)), 0, ReportSheet, 3)
+                            AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, ReportSheet, 3)
                             PlotFrameLayout.AddBindingRules(_looks(0), ReportSheet)
                             PlotFrameLayout.WriteDesignNotes(Rows, _looks(0), ReportSheet)
                             AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1118624), 0, _looks(0).AltHypoStr, 0, ReportSheet, 3)

@@ -246,7 +246,7 @@ Partial Public NotInheritable Class GSTwoPoissons
     Private Data As Object
     Private Revision As Integer
     Private _pttTitleText As String
-    Private Shrinkage As Double
-    Private IsReady As Boolean
+    Private RandomSeed As Double
+    Private SeedWasGenerated As Boolean
 End Class
 End Namespace

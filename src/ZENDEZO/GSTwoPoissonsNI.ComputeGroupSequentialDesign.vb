@@ -403,8 +403,8 @@ Namespace ZENDEZO
             ' Or on these integer settings is bitwise, so the test is true when any of the three
             ' is non-zero.
             If (ShowSignature Or TopSignatureCount Or LoopSignatureCount) <> 0 Then
-                Variance = SpecialFunctions.ToDouble2(PanelObjects(39).V(0))
-                TextBuilder.ValidateVariance(Variance, IsEnabled, Footnote)
+                RandomSeed = SpecialFunctions.ToDouble2(PanelObjects(39).V(0))
+                TextBuilder.ValidateVariance(RandomSeed, SeedWasGenerated, Footnote)
                 If Footnote <> "" Then
                     GoTo L4
                 End If

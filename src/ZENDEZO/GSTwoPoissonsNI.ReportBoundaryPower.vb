@@ -179,7 +179,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 						DEFlag = 1
 						AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(TimeNow).Del(DECnt).Delta, StringTable.ReadString(181898)), 0, _outputState)
 						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(Seed, 0), 0, _outputState, 3)
-						AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(Variance, IsEnabled, StringTable.ReadString(532631)), 0, _outputState, 3)
+						AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, _outputState, 3)
 						PlotFrameLayout.AddBindingRules(_looks(0), _outputState)
 						PlotFrameLayout.WriteDesignNotes(PrecisionDigits, _looks(0), _outputState)
 						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1118624), 0, _looks(0).AltHypoStr, 0, _outputState, 3)

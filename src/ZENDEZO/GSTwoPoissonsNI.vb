@@ -246,11 +246,11 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 	Private SeriesCount As Integer
 	Private SubtitleText As String
 	Private InteractionFactors() As Reporting.Factors.FactorType
-	Private Variance As Double
+	Private RandomSeed As Double
 	''' <summary>
-	''' Because Boolean defaults to False, a new instance reads as disabled until code sets this
+	''' Because Boolean defaults to False, a new instance reads as False until code sets this
 	''' field to True.
 	''' </summary>
-	Private IsEnabled As Boolean
+	Private SeedWasGenerated As Boolean
 End Class
 End Namespace

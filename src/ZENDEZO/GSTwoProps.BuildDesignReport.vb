@@ -155,7 +155,7 @@ JLoop:
                   JPCur = 1
                   AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(iMainStart).Del(j).Delta, StringTable.ReadString(181898)), 0, Output)
                   AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_tickCount, 0), 0, Output, 3)
-                  AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_stdError, _isEnabled, StringTable.ReadString(532631)), 0, Output, 3)
+                  AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, Output, 3)
                   PlotFrameLayout.AddBindingRules(_looks(0), Output)
                   PlotFrameLayout.WriteDesignNotes(_rowSpacing, _looks(0), Output)
                   AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1118624), 0, _looks(0).AltHypoStr, 0, Output, 3)

@@ -399,8 +399,8 @@ Namespace ZENDEZO
             ' Or on these integers is bitwise, so the block runs when any of the three is
             ' non-zero.
             If (_showIndex Or _showScale Or _showRulers) <> 0 Then
-                _stdError = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
-                Call TextBuilder.NominalLevelAtZeroStage1(_stdError, _isEnabled, _fontName)
+                _randomSeed = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
+                Call TextBuilder.NominalLevelAtZeroStage1(_randomSeed, _seedWasGenerated, _fontName)
                 If _fontName <> "" Then GoTo L4
             End If
 

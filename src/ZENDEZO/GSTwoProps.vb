@@ -233,11 +233,11 @@ Partial Public NotInheritable Class GSTwoProps
         Private _statusCode As Integer
         Private _secondLineText As String
         Private _allFactors As Reporting.Factors.FactorType()
-        Private _stdError As Double
+        Private _randomSeed As Double
         ''' <summary>
         ''' This starts as False until it is set.
         ''' </summary>
-        Private _isEnabled As Boolean
+        Private _seedWasGenerated As Boolean
 
 End Class
 End Namespace

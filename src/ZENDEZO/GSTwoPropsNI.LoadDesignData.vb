@@ -394,8 +394,8 @@ Namespace ZENDEZO
             ' The Or of the three integers is nonzero when any of them is nonzero. These fields
             ' are set only when entry 17, 18 or 19 is on.
             If (_withNotes Or _withTopTitleF Or _withSubtitleJ) <> 0 Then
-                Intercept = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
-                TextBuilder.CheckNumber(Intercept, IsEnabled, SheetName)
+                RandomSeed = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
+                TextBuilder.CheckNumber(RandomSeed, SeedWasGenerated, SheetName)
                 If SheetName <> "" Then GoTo ErrorTran
             End If
 

@@ -150,7 +150,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
 						HeaderDone = 1
 						AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(OnePropCount).Del(L).Delta, StringTable.ReadString(181898)), 0, Report)
 						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(Repeats, 0), 0, Report, 3)
-						AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(Intercept, IsEnabled, StringTable.ReadString(532631)), 0, Report, 3)
+						AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, Report, 3)
 						PlotFrameLayout.AddBindingRules(_looks(0), Report)
 						PlotFrameLayout.WriteDesignNotes(Offset, _looks(0), Report)
 						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1118624), 0, _looks(0).AltHypoStr, 0, Report, 3)

@@ -248,11 +248,11 @@ Partial Public NotInheritable Class GSTwoPropsNI
     Dim Total As Integer
     Dim _line1Text As String
     Dim AllFactors() As Reporting.Factors.FactorType
-    Dim Intercept As Double
+    Dim RandomSeed As Double
     ''' <summary>
     ''' IsEnabled starts as False until it is assigned.
     ''' </summary>
-    Dim IsEnabled As Boolean
+    Dim SeedWasGenerated As Boolean
 
     ''' <summary>
     ''' The constructor assigns nothing, so every field keeps its type default until some other code

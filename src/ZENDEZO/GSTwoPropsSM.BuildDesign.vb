@@ -377,12 +377,12 @@ Namespace ZENDEZO
             Cursor.Current = Cursors.WaitCursor
             GlobalSettings.UpdateErrorCode = 0
 
-            ' The three flags are combined with bitwise Or, so any nonzero flag triggers the
-            ' evaluation. These flags are only read when one of panels 17, 18 or 19 is nonzero;
+            ' The three flags are combined with bitwise Or, so any nonzero flag triggers the seed
+            ' check. These flags are only read when one of panels 17, 18 or 19 is nonzero;
             ' otherwise they keep the value they already had.
             If (_includeAxes Or _titleLegendFlag Or _repeatGridFlag) <> 0 Then
-                ExtraValue = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
-                TextBuilder.EvaluateExpression(ExtraValue, IsReady, AuthorName)
+                RandomSeed = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
+                TextBuilder.EvaluateExpression(RandomSeed, SeedWasGenerated, AuthorName)
                 If AuthorName <> "" Then GoTo BuildDesign_Fail
             End If
 

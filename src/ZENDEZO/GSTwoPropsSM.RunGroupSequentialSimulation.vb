@@ -138,7 +138,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                         closedel1 = 1
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(d).Del(N3).Delta, StringTable.ReadString(181898)), 0, Report)
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(PointSize, CStr(0)), 0, Report, 3)
-                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(ExtraValue, IsReady, StringTable.ReadString(532631)), 0, Report, 3)
+                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, Report, 3)
                         PlotFrameLayout.AddBindingRules(_looks(0), Report)
                         PlotFrameLayout.WriteDesignNotes(LabelOffset, _looks(0), Report)
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1118624), 0, _looks(0).AltHypoStr, 0, Report, 3)

@@ -253,8 +253,8 @@ Partial Public NotInheritable Class GSTwoPropsSM
     Private ExtraCount As Integer
     Private _line1bText As String
     Private ExtraFactors() As Reporting.Factors.FactorType
-    Private ExtraValue As Double
-    Private IsReady As Boolean
+    Private RandomSeed As Double
+    Private SeedWasGenerated As Boolean
 #End Region
 
 End Class

@@ -450,11 +450,11 @@ Partial Public NotInheritable Class GSTwoSurv
         Cursor.Current = Cursors.WaitCursor
         GlobalSettings.UpdateErrorCode = 0
 
-        ' The flags are combined with a bitwise Or, so any nonzero flag triggers the variance
+        ' The flags are combined with a bitwise Or, so any nonzero flag triggers the seed
         ' check.
         If (ShowNotes Or TopNotesFlag Or PlotOtherFlag) <> 0 Then
-            Variance = SpecialFunctions.ToDouble2(PanelObjects(39).V(0))
-            TextBuilder.CheckVariance(Variance, IsVisible, OutputPath)
+            RandomSeed = SpecialFunctions.ToDouble2(PanelObjects(39).V(0))
+            TextBuilder.CheckVariance(RandomSeed, SeedWasGenerated, OutputPath)
             If OutputPath <> "" Then
                 GoTo ErrorMessage
             End If

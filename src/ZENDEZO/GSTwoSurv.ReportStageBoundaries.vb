@@ -369,7 +369,7 @@ Namespace ZENDEZO
                             HeaderDone = 1
                             AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(k0).Del(DelSp).Delta, StringTable.ReadString(181898)), 0, ReportBuffer)
                             AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(Rank, "0"), 0, ReportBuffer, 3)
-                            AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(Variance, IsVisible, StringTable.ReadString(532631)), 0, ReportBuffer, 3)
+                            AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, ReportBuffer, 3)
 
                             ' Failure totals are summed over the remaining looks for this DelSp.
                             ' The note block is written only when at least one replicate failed.
@@ -1244,7 +1244,7 @@ Namespace ZENDEZO
                             HeaderDone = 1
                             AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1132646) & ListSamples.FormatNumberValue(_looks(k0).Del(DelSp).Delta, StringTable.ReadString(181898)), 0, ReportBuffer)
                             AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(Rank, "0"), 0, ReportBuffer, 3)
-                            AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(Variance, IsVisible, StringTable.ReadString(532631)), 0, ReportBuffer, 3)
+                            AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, ReportBuffer, 3)
                             If DelSp = 2 Then
                                 If k0 > 0 Then
                                     AutoReportModule.AppendFormattedNumber(StringTable.ReadString(798416), 0, ListSamples.FormatNumberValue(_looks(k0).M1.Mean, StringTable.ReadString(181898)), 0, ReportBuffer, 3)

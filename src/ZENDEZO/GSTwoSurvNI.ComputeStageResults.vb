@@ -333,7 +333,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
 
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(StudyNum).Del(DelIdx).Delta, StringTable.ReadString(181898)), 0, _report)
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_accrualStage, 0), 0, _report, 3)
-                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_exportScale, _isExportEnabled, StringTable.ReadString(532631)), 0, _report, 3)
+                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, _report, 3)
 
                         NoEventTotal = 0
                         For LookIdx = 1 To LookCount - StudyNum
@@ -1184,7 +1184,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
 
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1132646) & ListSamples.FormatNumberValue(_looks(StudyNum).Del(DelIdx).Delta, StringTable.ReadString(181898)), 0, _report)
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_accrualStage, 0), 0, _report, 3)
-                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_exportScale, _isExportEnabled, StringTable.ReadString(532631)), 0, _report, 3)
+                        AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, _report, 3)
 
                         If DelIdx = 2 Then
                             If StudyNum > 0 Then

@@ -406,8 +406,8 @@ Partial Public NotInheritable Class GSTwoSurvNI
         ' The flags are Integers, so Or is bitwise and the test passes when any one of them is
         ' nonzero.
         If (_printSpendFlag Or _showSpendFlag Or _repeatSpendFlag) <> 0 Then
-            _exportScale = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
-            TextBuilder.CheckExportScale(_exportScale, _isExportEnabled, _commentText)
+            _randomSeed = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
+            TextBuilder.CheckExportScale(_randomSeed, _seedWasGenerated, _commentText)
             If _commentText <> "" Then
                 GoTo L4
             End If

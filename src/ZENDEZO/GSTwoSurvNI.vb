@@ -283,11 +283,11 @@ Partial Public NotInheritable Class GSTwoSurvNI
     Private _nuisanceFactors() As Reporting.Factors.FactorType
     Private _reportLinePrefix As String
     Private _reportLineSuffix As String
-    Private _exportScale As Double
+    Private _randomSeed As Double
     ''' <summary>
     ''' Starts as False until assigned.
     ''' </summary>
-    Private _isExportEnabled As Boolean
+    Private _seedWasGenerated As Boolean
 
 End Class
 End Namespace

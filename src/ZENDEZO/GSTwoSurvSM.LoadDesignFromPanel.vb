@@ -485,8 +485,8 @@ Partial Public NotInheritable Class GSTwoSurvSM
       ' The Or is applied before the comparison, so the block runs when any of the three values is
       ' nonzero.
       If (_hasNinthPanel Or _topOptionG Or _repeatOptionJ) <> 0 Then
-         _finalEstimate = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
-         TextBuilder.ValidateCustomInput(_finalEstimate, _isComplete, _resultText)
+         _randomSeed = SpecialFunctions.ToDouble2(_panelObjects(39).V(0))
+         TextBuilder.ValidateCustomInput(_randomSeed, _seedWasGenerated, _resultText)
          If _resultText <> "" Then GoTo ExitWithErrorJ0
       End If
 

@@ -280,7 +280,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 						HeaderFlag = 1
 						AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(R).Del(DelNum).Delta, StringTable.ReadString(181898)), 0, _report)
 						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_padding, 0), 0, _report, 3)
-						AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_finalEstimate, _isComplete, StringTable.ReadString(532631)), 0, _report, 3)
+						AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, _report, 3)
 						RejectTotal = 0
 						RejectStr = ""
 						For K = 1 To LookCount - R
@@ -1096,7 +1096,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 						HeaderFlag = 1
 						AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1132646) & ListSamples.FormatNumberValue(_looks(R).Del(DelNum).Delta, StringTable.ReadString(181898)), 0, _report)
 						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_padding, 0), 0, _report, 3)
-						AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_finalEstimate, _isComplete, StringTable.ReadString(532631)), 0, _report, 3)
+						AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, _report, 3)
 						If (DelNum = 2) Then
 							If (R > 0) Then
 								AutoReportModule.AppendFormattedNumber(StringTable.ReadString(798416), 0, ListSamples.FormatNumberValue(_looks(R).M1.Mean, StringTable.ReadString(181898)), 0, _report, 3)

@@ -296,10 +296,10 @@ Partial Public NotInheritable Class GSTwoSurvSM
     Private _factorsG As Reporting.Factors.FactorType()
     Private _headerLine1 As String
     Private _headerLine2 As String
-    Private _finalEstimate As Double
+    Private _randomSeed As Double
     ''' <summary>
     ''' This starts False and is only set to True by an explicit assignment.
     ''' </summary>
-    Private _isComplete As Boolean
+    Private _seedWasGenerated As Boolean
 End Class
 End Namespace

@@ -282,7 +282,7 @@ Private _factorsPrimary() As Global.Reporting.Factors.FactorType
 Private _factorsSecondary() As Global.Reporting.Factors.FactorType
 Private ReportPrefix As String
 Private ReportSuffix As String
-Private Variance As Double
-Private IsVisible As Boolean
+Private RandomSeed As Double
+Private SeedWasGenerated As Boolean
 End Class
 End Namespace

@@ -188,8 +188,8 @@ Partial Public NotInheritable Class ReferenceIntervals
 
         ' The limit is read and validated only when SkipCount And ShowDetails is nonzero.
         If ((SkipCount And ShowDetails) <> 0) Then
-            Ceiling = SpecialFunctions.ToDouble2(PanelObjects(66).V(0))
-            Call TextBuilder.ValidateLimit(Ceiling, ShowPercent, Note)
+            RandomSeed = SpecialFunctions.ToDouble2(PanelObjects(66).V(0))
+            Call TextBuilder.ValidateLimit(RandomSeed, SeedWasGenerated, Note)
             If (Note <> "") Then GoTo ErrorFound
         End If
 

@@ -60,7 +60,7 @@ Partial Public NotInheritable Class ReferenceIntervals
 		Str(5) = ListSamples.FormatNumberValue(Grid(1, 1).Spread, StringTable.ReadString(560295))
 		AutoReportModule.AddFooterText(String.Concat(Str), 0, Document, 0)
 		If ShowDetails <> 0 Then
-			AutoReportModule.AddFooterText(StringTable.ReadString(1325944) & Grid(1, 1).CodeNumber.ToString() & StringTable.ReadString(193492) & TextBuilder.FormatSeed(Ceiling, ShowPercent, StringTable.ReadString(566560)), 0, Document, 0)
+			AutoReportModule.AddFooterText(StringTable.ReadString(1325944) & Grid(1, 1).CodeNumber.ToString() & StringTable.ReadString(193492) & TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(566560)), 0, Document, 0)
 		End If
 		AutoReportModule.ApplyKeepTogetherLayout(Document, MatrixPrintHelpers.Defaults.Center, True, "", "", AutoReportModule.BlockKind.Default2, Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
 	End Sub

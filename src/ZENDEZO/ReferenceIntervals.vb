@@ -350,9 +350,9 @@ Partial Public NotInheritable Class ReferenceIntervals
 
     Private Bucket As Integer
 
-    Private Ceiling As Double
+    Private RandomSeed As Double
 
-    Private ShowPercent As Boolean
+    Private SeedWasGenerated As Boolean
 
 End Class
 End Namespace
