@@ -98,8 +98,8 @@ Partial Public NotInheritable Class GSOneMeanT
             ShowInformationRates = CInt(Panels(312).V(0))
         End If
 
-        Column4Index = CInt(Panels(320).V(0))
-        If Column4Index < 2 Then Column4Index = 1000
+        SimulationCount = CInt(Panels(320).V(0))
+        If SimulationCount < 2 Then SimulationCount = 1000
 
         Direction = CInt(Panels(321).V(0))
         ShowFirstStageLines = CInt(Panels(323).V(0))

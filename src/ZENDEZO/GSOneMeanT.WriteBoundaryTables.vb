@@ -6,7 +6,7 @@ Partial Public NotInheritable Class GSOneMeanT
 	#Region "WriteBoundaryTables - Outputs to Document Window"
 
 	''' <summary>
-	''' Simulates each enabled delta scenario Column4Index times over the looks after Stage. It then
+	''' Simulates each enabled delta scenario SimulationCount times over the looks after Stage. It then
 	''' writes one table per scenario with each look's boundaries on the t scale and the proportion
 	''' of replications crossing them. When Stage is at or past ItemCount nothing is simulated, and
 	''' each scenario gets only a header and a closing note. RowCount returns the rows written for
@@ -43,7 +43,7 @@ Partial Public NotInheritable Class GSOneMeanT
 
 			' Dimensions are scenario, look after Stage, and replication. Index 0 is unused in
 			' each, since every loop starts at 1.
-			ReDim TestStatGS(_looks(0).NumDels, ItemCount - Stage, Column4Index)
+			ReDim TestStatGS(_looks(0).NumDels, ItemCount - Stage, SimulationCount)
 
 			For l = 1 To _looks(0).NumDels
 
@@ -54,14 +54,14 @@ Partial Public NotInheritable Class GSOneMeanT
 				If l = 2 And _looks(0).DelDataFlag = 0 Then Continue For
 
 				'loop for each iteration
-				For M = 1 To Column4Index
+				For M = 1 To SimulationCount
 
 					' A progress note is written every 1000 replications, separately for each
 					' scenario.
 					If M Mod 1000 = 0 Then
 						With _panelFrm
 							StyleMapper.AppendLine(.RichTextBox_Notes, "Processing Replication " & M.ToString & _
-								" out of " & Column4Index.ToString & vbCrLf)
+								" out of " & SimulationCount.ToString & vbCrLf)
 						End With
 					End If
 
@@ -158,8 +158,8 @@ Partial Public NotInheritable Class GSOneMeanT
 				' single-bound design the proportions then sum over looks to the chance of ever
 				' crossing. The flags are allocated only when Direction = 0.
 				If Direction = 0 Then
-					ReDim Bound1Stopped(Column4Index)
-					ReDim Bound2Stopped(Column4Index)
+					ReDim Bound1Stopped(SimulationCount)
+					ReDim Bound2Stopped(SimulationCount)
 				End If
 
 				' These arrays are reset per scenario. Looks at or before Stage keep 0, because
@@ -178,7 +178,7 @@ Partial Public NotInheritable Class GSOneMeanT
 						' Each scenario's table is titled with that scenario's Delta from the
 						' current look.
 						AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(Stage).Del(l).Delta, StringTable.ReadString(181898)), 0, Report)
-						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(Column4Index, CStr(0)), 0, Report, 3)
+						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(SimulationCount, CStr(0)), 0, Report, 3)
 						AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, Report, 3)
 						PlotFrameLayout.AddBindingRules(_looks(0), Report)
 						PlotFrameLayout.WriteDesignNotes(Direction, _looks(0), Report)
@@ -290,13 +290,13 @@ Partial Public NotInheritable Class GSOneMeanT
 									If k > Stage Then
 										Bound1Count = 0
 										If Direction = 1 Then
-											For i = 1 To Column4Index
+											For i = 1 To SimulationCount
 												If TestStatGS(l, k - Stage, i) > ConvertZtoT(.BE.HiBndZ(k), .df(k)) Then
 													Bound1Count = Bound1Count + 1
 												End If
 											Next
 										Else
-											For i = 1 To Column4Index
+											For i = 1 To SimulationCount
 												If (Bound1Stopped(i) = 0) Then
 													If TestStatGS(l, k - Stage, i) > ConvertZtoT(.BE.HiBndZ(k), .df(k)) Then
 														Bound1Count = Bound1Count + 1
@@ -308,7 +308,7 @@ Partial Public NotInheritable Class GSOneMeanT
 										' This is a proportion of all replications, not of those
 										' still running. For example, 812 crossings out of 1000
 										' replications gives 0.812.
-										Power(k) = Bound1Count / Column4Index
+										Power(k) = Bound1Count / SimulationCount
 									End If
 								Else
 									RowBuffer(4) = ListSamples.FormatNumberValue(ConvertZtoT(TenToMissing(.BE.LoBndZ(k)), .df(k)), ReportName)
@@ -316,13 +316,13 @@ Partial Public NotInheritable Class GSOneMeanT
 									If k > Stage Then
 										Bound1Count = 0
 										If Direction = 1 Then
-											For i = 1 To Column4Index
+											For i = 1 To SimulationCount
 												If TestStatGS(l, k - Stage, i) < ConvertZtoT(.BE.LoBndZ(k), .df(k)) Then
 													Bound1Count = Bound1Count + 1
 												End If
 											Next
 										Else
-											For i = 1 To Column4Index
+											For i = 1 To SimulationCount
 												If (Bound1Stopped(i) = 0) Then
 													If TestStatGS(l, k - Stage, i) < ConvertZtoT(.BE.LoBndZ(k), .df(k)) Then
 														Bound1Count = Bound1Count + 1
@@ -331,7 +331,7 @@ Partial Public NotInheritable Class GSOneMeanT
 												End If
 											Next
 										End If
-										Power(k) = Bound1Count / Column4Index
+										Power(k) = Bound1Count / SimulationCount
 									End If
 								End If
 							End With
@@ -351,7 +351,7 @@ Partial Public NotInheritable Class GSOneMeanT
 										Bound1Count = 0
 										Bound2Count = 0
 										If Direction = 1 Then
-											For i = 1 To Column4Index
+											For i = 1 To SimulationCount
 												' ElseIf means that at a single look a replication
 												' counts for at most one bound, and the upper check
 												' takes precedence.
@@ -362,7 +362,7 @@ Partial Public NotInheritable Class GSOneMeanT
 												End If
 											Next
 										Else
-											For i = 1 To Column4Index
+											For i = 1 To SimulationCount
 												' Each bound keeps its own stop flags. A replication
 												' stopped on one side can still be counted on the
 												' other side at a later look.
@@ -380,8 +380,8 @@ Partial Public NotInheritable Class GSOneMeanT
 												End If
 											Next
 										End If
-										Power(k) = Bound1Count / Column4Index
-										PowerLower(k) = Bound2Count / Column4Index
+										Power(k) = Bound1Count / SimulationCount
+										PowerLower(k) = Bound2Count / SimulationCount
 									End If
 									RowBuffer(5) = FormatValue(k, Stage, Power(k), PropsActFormat)
 									RowBuffer(7) = FormatValue(k, Stage, PowerLower(k), PropsActFormat)
@@ -392,7 +392,7 @@ Partial Public NotInheritable Class GSOneMeanT
 										Bound1Count = 0
 										Bound2Count = 0
 										If Direction = 1 Then
-											For i = 1 To Column4Index
+											For i = 1 To SimulationCount
 												If TestStatGS(l, k - Stage, i) < ConvertZtoT(.BE.LoBndZ(k), .df(k)) Then
 													Bound1Count = Bound1Count + 1
 												ElseIf TestStatGS(l, k - Stage, i) > ConvertZtoT(.BH.HiBndZ(k), .df(k)) Then
@@ -400,7 +400,7 @@ Partial Public NotInheritable Class GSOneMeanT
 												End If
 											Next
 										Else
-											For i = 1 To Column4Index
+											For i = 1 To SimulationCount
 												If Bound1Stopped(i) = 0 Then
 													If TestStatGS(l, k - Stage, i) < ConvertZtoT(.BE.LoBndZ(k), .df(k)) Then
 														Bound1Count = Bound1Count + 1
@@ -415,8 +415,8 @@ Partial Public NotInheritable Class GSOneMeanT
 												End If
 											Next
 										End If
-										Power(k) = Bound1Count / Column4Index
-										PowerLower(k) = Bound2Count / Column4Index
+										Power(k) = Bound1Count / SimulationCount
+										PowerLower(k) = Bound2Count / SimulationCount
 									End If
 									RowBuffer(5) = FormatValue(k, Stage, Power(k), PropsActFormat)
 									RowBuffer(7) = FormatValue(k, Stage, PowerLower(k), PropsActFormat)
@@ -434,7 +434,7 @@ Partial Public NotInheritable Class GSOneMeanT
 										Bound1Count = 0
 										FutilityCount = 0
 										If Direction = 1 Then
-											For i = 1 To Column4Index
+											For i = 1 To SimulationCount
 												If TestStatGS(l, k - Stage, i) > ConvertZtoT(.BE.HiBndZ(k), .df(k)) Then
 													Bound1Count = Bound1Count + 1
 												ElseIf TestStatGS(l, k - Stage, i) < ConvertZtoT(.BFE.LoBndZ(k), .df(k)) Then
@@ -442,7 +442,7 @@ Partial Public NotInheritable Class GSOneMeanT
 												End If
 											Next
 										Else
-											For i = 1 To Column4Index
+											For i = 1 To SimulationCount
 												If Bound1Stopped(i) = 0 Then
 													If TestStatGS(l, k - Stage, i) > ConvertZtoT(.BE.HiBndZ(k), .df(k)) Then
 														Bound1Count = Bound1Count + 1
@@ -469,8 +469,8 @@ Partial Public NotInheritable Class GSOneMeanT
 												End If
 											Next
 										End If
-										Power(k) = Bound1Count / Column4Index
-										PowerFutility(k) = FutilityCount / Column4Index
+										Power(k) = Bound1Count / SimulationCount
+										PowerFutility(k) = FutilityCount / SimulationCount
 									End If
 									RowBuffer(5) = FormatValue(k, Stage, Power(k), PropsActFormat)
 									RowBuffer(7) = FormatValue(k, Stage, PowerFutility(k), PropsActFormat)
@@ -481,7 +481,7 @@ Partial Public NotInheritable Class GSOneMeanT
 										Bound1Count = 0
 										FutilityCount = 0
 										If Direction = 1 Then
-											For i = 1 To Column4Index
+											For i = 1 To SimulationCount
 												If TestStatGS(l, k - Stage, i) < ConvertZtoT(.BE.LoBndZ(k), .df(k)) Then
 													Bound1Count = Bound1Count + 1
 												ElseIf TestStatGS(l, k - Stage, i) > ConvertZtoT(.BFE.HiBndZ(k), .df(k)) Then
@@ -489,7 +489,7 @@ Partial Public NotInheritable Class GSOneMeanT
 												End If
 											Next
 										Else
-											For i = 1 To Column4Index
+											For i = 1 To SimulationCount
 												If Bound1Stopped(i) = 0 Then
 													If TestStatGS(l, k - Stage, i) < ConvertZtoT(.BE.LoBndZ(k), .df(k)) Then
 														Bound1Count = Bound1Count + 1
@@ -508,8 +508,8 @@ Partial Public NotInheritable Class GSOneMeanT
 												End If
 											Next
 										End If
-										Power(k) = Bound1Count / Column4Index
-										PowerFutility(k) = FutilityCount / Column4Index
+										Power(k) = Bound1Count / SimulationCount
+										PowerFutility(k) = FutilityCount / SimulationCount
 									End If
 									RowBuffer(5) = FormatValue(k, Stage, Power(k), PropsActFormat)
 									RowBuffer(7) = FormatValue(k, Stage, PowerFutility(k), PropsActFormat)
@@ -534,7 +534,7 @@ Partial Public NotInheritable Class GSOneMeanT
 										Bound2Count = 0
 										Futility2Count = 0
 										If Direction = 1 Then
-											For i = 1 To Column4Index
+											For i = 1 To SimulationCount
 												If TestStatGS(l, k - Stage, i) > ConvertZtoT(.BE.HiBndZ(k), .df(k)) Then
 													Bound1Count = Bound1Count + 1
 												ElseIf TestStatGS(l, k - Stage, i) < ConvertZtoT(.BFE.LoBndZ(k), .df(k)) Then
@@ -550,7 +550,7 @@ Partial Public NotInheritable Class GSOneMeanT
 												End If
 											Next
 										Else
-											For i = 1 To Column4Index
+											For i = 1 To SimulationCount
 												' One stop flag serves the upper efficacy bound, the
 												' second bound and the futility region, checked in
 												' that order. A replication stopped by an earlier
@@ -613,10 +613,10 @@ Partial Public NotInheritable Class GSOneMeanT
 												End If
 											Next
 										End If
-										Power(k) = Bound1Count / Column4Index
-										PowerFutility(k) = FutilityCount / Column4Index
-										PowerLower(k) = Bound2Count / Column4Index
-										PowerFutilityH(k) = Futility2Count / Column4Index
+										Power(k) = Bound1Count / SimulationCount
+										PowerFutility(k) = FutilityCount / SimulationCount
+										PowerLower(k) = Bound2Count / SimulationCount
+										PowerFutilityH(k) = Futility2Count / SimulationCount
 									End If
 									RowBuffer(5) = FormatValue(k, Stage, Power(k), PropsActFormat)
 									RowBuffer(7) = FormatValue(k, Stage, PowerFutility(k), PropsActFormat)
@@ -635,7 +635,7 @@ Partial Public NotInheritable Class GSOneMeanT
 										Bound2Count = 0
 										Futility2Count = 0
 										If Direction = 1 Then
-											For i = 1 To Column4Index
+											For i = 1 To SimulationCount
 												If TestStatGS(l, k - Stage, i) < ConvertZtoT(.BE.LoBndZ(k), .df(k)) Then
 													Bound1Count = Bound1Count + 1
 												ElseIf TestStatGS(l, k - Stage, i) > ConvertZtoT(.BFE.HiBndZ(k), .df(k)) Then
@@ -648,7 +648,7 @@ Partial Public NotInheritable Class GSOneMeanT
 												End If
 											Next
 										Else
-											For i = 1 To Column4Index
+											For i = 1 To SimulationCount
 												If Bound1Stopped(i) = 0 Then
 													If TestStatGS(l, k - Stage, i) < ConvertZtoT(.BE.LoBndZ(k), .df(k)) Then
 														Bound1Count = Bound1Count + 1
@@ -699,10 +699,10 @@ Partial Public NotInheritable Class GSOneMeanT
 												End If
 											Next
 										End If
-										Power(k) = Bound1Count / Column4Index
-										PowerFutility(k) = FutilityCount / Column4Index
-										PowerLower(k) = Bound2Count / Column4Index
-										PowerFutilityH(k) = Futility2Count / Column4Index
+										Power(k) = Bound1Count / SimulationCount
+										PowerFutility(k) = FutilityCount / SimulationCount
+										PowerLower(k) = Bound2Count / SimulationCount
+										PowerFutilityH(k) = Futility2Count / SimulationCount
 									End If
 									RowBuffer(5) = FormatValue(k, Stage, Power(k), PropsActFormat)
 									RowBuffer(7) = FormatValue(k, Stage, PowerFutility(k), PropsActFormat)
@@ -725,7 +725,7 @@ Partial Public NotInheritable Class GSOneMeanT
 										Bound1Count = 0
 										FutilityCount = 0
 										If Direction = 1 Then
-											For i = 1 To Column4Index
+											For i = 1 To SimulationCount
 												If TestStatGS(l, k - Stage, i) > ConvertZtoT(.BE.HiBndZ(k), .df(k)) Then
 													Bound1Count = Bound1Count + 1
 												ElseIf TestStatGS(l, k - Stage, i) < ConvertZtoT(.BFE.LoBndZ(k), .df(k)) Then
@@ -733,7 +733,7 @@ Partial Public NotInheritable Class GSOneMeanT
 												End If
 											Next
 										Else
-											For i = 1 To Column4Index
+											For i = 1 To SimulationCount
 												If Bound1Stopped(i) = 0 Then
 													If TestStatGS(l, k - Stage, i) > ConvertZtoT(.BE.HiBndZ(k), .df(k)) Then
 														Bound1Count = Bound1Count + 1
@@ -752,8 +752,8 @@ Partial Public NotInheritable Class GSOneMeanT
 												End If
 											Next
 										End If
-										Power(k) = Bound1Count / Column4Index
-										PowerFutility(k) = FutilityCount / Column4Index
+										Power(k) = Bound1Count / SimulationCount
+										PowerFutility(k) = FutilityCount / SimulationCount
 									End If
 									RowBuffer(5) = FormatValue(k, Stage, Power(k), PropsActFormat)
 									RowBuffer(7) = FormatValue(k, Stage, PowerFutility(k), PropsActFormat)
@@ -764,7 +764,7 @@ Partial Public NotInheritable Class GSOneMeanT
 										Bound1Count = 0
 										FutilityCount = 0
 										If Direction = 1 Then
-											For i = 1 To Column4Index
+											For i = 1 To SimulationCount
 												If TestStatGS(l, k - Stage, i) < ConvertZtoT(.BE.LoBndZ(k), .df(k)) Then
 													Bound1Count = Bound1Count + 1
 												ElseIf TestStatGS(l, k - Stage, i) > ConvertZtoT(.BFE.HiBndZ(k), .df(k)) Then
@@ -772,7 +772,7 @@ Partial Public NotInheritable Class GSOneMeanT
 												End If
 											Next
 										Else
-											For i = 1 To Column4Index
+											For i = 1 To SimulationCount
 												If Bound1Stopped(i) = 0 Then
 													If TestStatGS(l, k - Stage, i) < ConvertZtoT(.BE.LoBndZ(k), .df(k)) Then
 														Bound1Count = Bound1Count + 1
@@ -791,8 +791,8 @@ Partial Public NotInheritable Class GSOneMeanT
 												End If
 											Next
 										End If
-										Power(k) = Bound1Count / Column4Index
-										PowerFutility(k) = FutilityCount / Column4Index
+										Power(k) = Bound1Count / SimulationCount
+										PowerFutility(k) = FutilityCount / SimulationCount
 									End If
 									RowBuffer(5) = FormatValue(k, Stage, Power(k), PropsActFormat)
 									RowBuffer(7) = FormatValue(k, Stage, PowerFutility(k), PropsActFormat)
@@ -818,7 +818,7 @@ Partial Public NotInheritable Class GSOneMeanT
 										Bound2Count = 0
 										Futility2Count = 0
 										If Direction = 1 Then
-											For i = 1 To Column4Index
+											For i = 1 To SimulationCount
 												If TestStatGS(l, k - Stage, i) > ConvertZtoT(.BE.HiBndZ(k), .df(k)) Then
 													Bound1Count = Bound1Count + 1
 												ElseIf TestStatGS(l, k - Stage, i) < ConvertZtoT(.BFE.LoBndZ(k), .df(k)) Then
@@ -831,7 +831,7 @@ Partial Public NotInheritable Class GSOneMeanT
 												End If
 											Next
 										Else
-											For i = 1 To Column4Index
+											For i = 1 To SimulationCount
 												If Bound1Stopped(i) = 0 Then
 													If TestStatGS(l, k - Stage, i) > ConvertZtoT(.BE.HiBndZ(k), .df(k)) Then
 														Bound1Count = Bound1Count + 1
@@ -878,10 +878,10 @@ Partial Public NotInheritable Class GSOneMeanT
 												End If
 											Next
 										End If
-										Power(k) = Bound1Count / Column4Index
-										PowerFutility(k) = FutilityCount / Column4Index
-										PowerLower(k) = Bound2Count / Column4Index
-										PowerFutilityH(k) = Futility2Count / Column4Index
+										Power(k) = Bound1Count / SimulationCount
+										PowerFutility(k) = FutilityCount / SimulationCount
+										PowerLower(k) = Bound2Count / SimulationCount
+										PowerFutilityH(k) = Futility2Count / SimulationCount
 									End If
 									RowBuffer(5) = FormatValue(k, Stage, Power(k), PropsActFormat)
 									RowBuffer(7) = FormatValue(k, Stage, PowerFutility(k), PropsActFormat)
@@ -898,7 +898,7 @@ Partial Public NotInheritable Class GSOneMeanT
 										Bound2Count = 0
 										Futility2Count = 0
 										If Direction = 1 Then
-											For i = 1 To Column4Index
+											For i = 1 To SimulationCount
 												If TestStatGS(l, k - Stage, i) < ConvertZtoT(.BE.LoBndZ(k), .df(k)) Then
 													Bound1Count = Bound1Count + 1
 												ElseIf TestStatGS(l, k - Stage, i) > ConvertZtoT(.BFE.HiBndZ(k), .df(k)) Then
@@ -911,7 +911,7 @@ Partial Public NotInheritable Class GSOneMeanT
 												End If
 											Next
 										Else
-											For i = 1 To Column4Index
+											For i = 1 To SimulationCount
 												If Bound1Stopped(i) = 0 Then
 													If TestStatGS(l, k - Stage, i) < ConvertZtoT(.BE.LoBndZ(k), .df(k)) Then
 														Bound1Count = Bound1Count + 1
@@ -958,10 +958,10 @@ Partial Public NotInheritable Class GSOneMeanT
 												End If
 											Next
 										End If
-										Power(k) = Bound1Count / Column4Index
-										PowerFutility(k) = FutilityCount / Column4Index
-										PowerLower(k) = Bound2Count / Column4Index
-										PowerFutilityH(k) = Futility2Count / Column4Index
+										Power(k) = Bound1Count / SimulationCount
+										PowerFutility(k) = FutilityCount / SimulationCount
+										PowerLower(k) = Bound2Count / SimulationCount
+										PowerFutilityH(k) = Futility2Count / SimulationCount
 									End If
 									RowBuffer(5) = FormatValue(k, Stage, Power(k), PropsActFormat)
 									RowBuffer(7) = FormatValue(k, Stage, PowerFutility(k), PropsActFormat)

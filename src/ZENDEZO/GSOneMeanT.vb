@@ -189,7 +189,7 @@ Namespace ZENDEZO
 
 		Private Column3Index As Integer
 
-		Private Column4Index As Integer
+		Private SimulationCount As Integer
 
 		Private Column5Index As Integer
 

@@ -6,7 +6,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
 
     ''' <summary>
     ''' Runs the simulation and writes one crossing-probability table per enabled delta. When P is
-    ''' below _lookCount, each of _markerSize replicates is extended to the last look and a t
+    ''' below _lookCount, each of _simulationCount replicates is extended to the last look and a t
     ''' statistic is stored for every look after P. When P is _lookCount or more, nothing is
     ''' simulated and each enabled delta gets only a header and a fixed message. Count is reset for
     ''' each delta, so on return it holds the number of rows written for the last delta processed.
@@ -72,7 +72,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
             ' is left unused. For example, with NumDels = 2, three looks left and 10000
             ' replicates, it holds 3 × 4 × 10001 = 120012 Doubles. Slots for deltas skipped by the
             ' flags stay at zero and are never read.
-            ReDim T(_looks(0).NumDels, _lookCount - P, _markerSize)
+            ReDim T(_looks(0).NumDels, _lookCount - P, _simulationCount)
 
             For Del = 1 To _looks(0).NumDels
 
@@ -87,11 +87,11 @@ Partial Public NotInheritable Class GSOneMeanTNI
                     Continue For
                 End If
 
-                For L = 1 To _markerSize
+                For L = 1 To _simulationCount
                     ' A progress note is written every 1000 replicates. For example, with
-                    ' _markerSize = 10000 that gives 10 notes for each enabled delta.
+                    ' _simulationCount = 10000 that gives 10 notes for each enabled delta.
                     If L Mod 1000 = 0 Then
-                        StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, "Current calculation " & L.ToString & " of " & _markerSize.ToString & vbCrLf)
+                        StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, "Current calculation " & L.ToString & " of " & _simulationCount.ToString & vbCrLf)
                     End If
 
                     ' ReDim allocates a new X for each replicate, filled with zeros, so the
@@ -205,8 +205,8 @@ Partial Public NotInheritable Class GSOneMeanTNI
                     ' The stop flags are only allocated when _fontSize = 0, and only the branches
                     ' where _fontSize is not 1 read them. They are reallocated for each delta,
                     ' which clears them, so stops under one delta never carry into the next.
-                    ReDim Stopped(_markerSize)
-                    ReDim StoppedHarm(_markerSize)
+                    ReDim Stopped(_simulationCount)
+                    ReDim StoppedHarm(_simulationCount)
                 End If
                 ' The probability arrays are reallocated for each delta so that one delta's rates
                 ' do not appear in the next delta's table.
@@ -227,7 +227,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
                         ' The same title is used for every design case, and a header text follows
                         ' in each Select Case arm.
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(P).Del(Del).Delta, StringTable.ReadString(181898)), 0, _reportContext)
-                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_markerSize, "0"), 0, _reportContext, 3)
+                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_simulationCount, "0"), 0, _reportContext, 3)
                         AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, _reportContext, 3)
                         PlotFrameLayout.AddBindingRules(_looks(0), _reportContext)
                         PlotFrameLayout.WriteDesignNotes(_fontSize, _looks(0), _reportContext)
@@ -344,7 +344,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                         ' per-look efficacy figures add up to an overall crossing
                                         ' rate.
                                         If _fontSize = 1 Then
-                                            For Sim = 1 To _markerSize
+                                            For Sim = 1 To _simulationCount
                                                 ' The stored bound is converted with the degrees of
                                                 ' freedom of this look, so it is on the same scale
                                                 ' as T, which is built from the sample SD.
@@ -353,7 +353,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                                 End If
                                             Next Sim
                                         Else
-                                            For Sim = 1 To _markerSize
+                                            For Sim = 1 To _simulationCount
                                                 If Stopped(Sim) = 0 Then
                                                     If T(Del, Look - P, Sim) > ConvertZtoT(.BE.HiBndZ(Look), .df(Look)) Then
                                                         NEfficacy += 1
@@ -366,20 +366,20 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                         ' the rate keeps its fraction. For example, 237 crossings
                                         ' out of 1000 replicates gives 0.237. Looks up to P keep
                                         ' the zero set by the ReDim above.
-                                        ProbEfficacy(Look) = NEfficacy / _markerSize
+                                        ProbEfficacy(Look) = NEfficacy / _simulationCount
                                     End If
                                 Else
                                     RowValues(4) = ListSamples.FormatNumberValue(ConvertZtoT(TenToMissing(.BE.LoBndZ(Look)), .df(Look)), _summaryText)
                                     If Look > P Then
                                         NEfficacy = 0
                                         If _fontSize = 1 Then
-                                            For Sim = 1 To _markerSize
+                                            For Sim = 1 To _simulationCount
                                                 If T(Del, Look - P, Sim) < ConvertZtoT(.BE.LoBndZ(Look), .df(Look)) Then
                                                     NEfficacy += 1
                                                 End If
                                             Next Sim
                                         Else
-                                            For Sim = 1 To _markerSize
+                                            For Sim = 1 To _simulationCount
                                                 If Stopped(Sim) = 0 Then
                                                     If T(Del, Look - P, Sim) < ConvertZtoT(.BE.LoBndZ(Look), .df(Look)) Then
                                                         NEfficacy += 1
@@ -388,7 +388,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                                 End If
                                             Next Sim
                                         End If
-                                        ProbEfficacy(Look) = NEfficacy / _markerSize
+                                        ProbEfficacy(Look) = NEfficacy / _simulationCount
                                     End If
                                 End If
                                 ' The efficacy rate is written for every look. Looks up to P pass
@@ -410,7 +410,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                         NEfficacy = 0
                                         NHarm = 0
                                         If _fontSize = 1 Then
-                                            For Sim = 1 To _markerSize
+                                            For Sim = 1 To _simulationCount
                                                 If T(Del, Look - P, Sim) > ConvertZtoT(.BE.HiBndZ(Look), .df(Look)) Then
                                                     ' ElseIf makes efficacy and harm exclusive within
                                                     ' one look on this path. A replicate above the first
@@ -422,7 +422,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                                 End If
                                             Next Sim
                                         Else
-                                            For Sim = 1 To _markerSize
+                                            For Sim = 1 To _simulationCount
                                                 If Stopped(Sim) = 0 Then
                                                     If T(Del, Look - P, Sim) > ConvertZtoT(.BE.HiBndZ(Look), .df(Look)) Then
                                                         NEfficacy += 1
@@ -442,8 +442,8 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                                 End If
                                             Next Sim
                                         End If
-                                        ProbEfficacy(Look) = NEfficacy / _markerSize
-                                        ProbHarm(Look) = NHarm / _markerSize
+                                        ProbEfficacy(Look) = NEfficacy / _simulationCount
+                                        ProbHarm(Look) = NHarm / _simulationCount
                                     End If
                                     RowValues(5) = FormatValue(Look, P, ProbEfficacy(Look), PropsActFormat)
                                     RowValues(7) = FormatValue(Look, P, ProbHarm(Look), PropsActFormat)
@@ -454,7 +454,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                         NEfficacy = 0
                                         NHarm = 0
                                         If _fontSize = 1 Then
-                                            For Sim = 1 To _markerSize
+                                            For Sim = 1 To _simulationCount
                                                 If T(Del, Look - P, Sim) < ConvertZtoT(.BE.LoBndZ(Look), .df(Look)) Then
                                                     NEfficacy += 1
                                                 ElseIf T(Del, Look - P, Sim) > ConvertZtoT(.BH.HiBndZ(Look), .df(Look)) Then
@@ -462,7 +462,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                                 End If
                                             Next Sim
                                         Else
-                                            For Sim = 1 To _markerSize
+                                            For Sim = 1 To _simulationCount
                                                 If Stopped(Sim) = 0 Then
                                                     If T(Del, Look - P, Sim) < ConvertZtoT(.BE.LoBndZ(Look), .df(Look)) Then
                                                         NEfficacy += 1
@@ -477,8 +477,8 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                                 End If
                                             Next Sim
                                         End If
-                                        ProbEfficacy(Look) = NEfficacy / _markerSize
-                                        ProbHarm(Look) = NHarm / _markerSize
+                                        ProbEfficacy(Look) = NEfficacy / _simulationCount
+                                        ProbHarm(Look) = NHarm / _simulationCount
                                     End If
                                     RowValues(5) = FormatValue(Look, P, ProbEfficacy(Look), PropsActFormat)
                                     RowValues(7) = FormatValue(Look, P, ProbHarm(Look), PropsActFormat)
@@ -497,7 +497,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                         NEfficacy = 0
                                         NFutility = 0
                                         If _fontSize = 1 Then
-                                            For Sim = 1 To _markerSize
+                                            For Sim = 1 To _simulationCount
                                                 If T(Del, Look - P, Sim) > ConvertZtoT(.BE.HiBndZ(Look), .df(Look)) Then
                                                     NEfficacy += 1
                                                 ElseIf T(Del, Look - P, Sim) < ConvertZtoT(.BFE.LoBndZ(Look), .df(Look)) Then
@@ -505,7 +505,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                                 End If
                                             Next Sim
                                         Else
-                                            For Sim = 1 To _markerSize
+                                            For Sim = 1 To _simulationCount
                                                 If Stopped(Sim) = 0 Then
                                                     If T(Del, Look - P, Sim) > ConvertZtoT(.BE.HiBndZ(Look), .df(Look)) Then
                                                         NEfficacy += 1
@@ -531,8 +531,8 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                                 End If
                                             Next Sim
                                         End If
-                                        ProbEfficacy(Look) = NEfficacy / _markerSize
-                                        ProbFutility(Look) = NFutility / _markerSize
+                                        ProbEfficacy(Look) = NEfficacy / _simulationCount
+                                        ProbFutility(Look) = NFutility / _simulationCount
                                     End If
                                     RowValues(5) = FormatValue(Look, P, ProbEfficacy(Look), PropsActFormat)
                                     RowValues(7) = FormatValue(Look, P, ProbFutility(Look), PropsActFormat)
@@ -543,7 +543,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                         NEfficacy = 0
                                         NFutility = 0
                                         If _fontSize = 1 Then
-                                            For Sim = 1 To _markerSize
+                                            For Sim = 1 To _simulationCount
                                                 ' This mirrors the other orientation: efficacy is
                                                 ' now a move below the lower bound and futility a
                                                 ' move above the upper one.
@@ -554,7 +554,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                                 End If
                                             Next Sim
                                         Else
-                                            For Sim = 1 To _markerSize
+                                            For Sim = 1 To _simulationCount
                                                 If Stopped(Sim) = 0 Then
                                                     If T(Del, Look - P, Sim) < ConvertZtoT(.BE.LoBndZ(Look), .df(Look)) Then
                                                         NEfficacy += 1
@@ -573,8 +573,8 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                                 End If
                                             Next Sim
                                         End If
-                                        ProbEfficacy(Look) = NEfficacy / _markerSize
-                                        ProbFutility(Look) = NFutility / _markerSize
+                                        ProbEfficacy(Look) = NEfficacy / _simulationCount
+                                        ProbFutility(Look) = NFutility / _simulationCount
                                     End If
                                     RowValues(5) = FormatValue(Look, P, ProbEfficacy(Look), PropsActFormat)
                                     RowValues(7) = FormatValue(Look, P, ProbFutility(Look), PropsActFormat)
@@ -600,7 +600,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                         NHarm = 0
                                         NHarmFutility = 0
                                         If _fontSize = 1 Then
-                                            For Sim = 1 To _markerSize
+                                            For Sim = 1 To _simulationCount
                                                 ' On the _fontSize = 1 path, the efficacy and
                                                 ' futility pair and the harm pair are checked
                                                 ' independently. One replicate can add to one count
@@ -617,7 +617,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                                 End If
                                             Next Sim
                                         Else
-                                            For Sim = 1 To _markerSize
+                                            For Sim = 1 To _simulationCount
                                                 If Stopped(Sim) = 0 Then
                                                     If T(Del, Look - P, Sim) > ConvertZtoT(.BE.HiBndZ(Look), .df(Look)) Then
                                                         NEfficacy += 1
@@ -683,10 +683,10 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                                 End If
                                             Next Sim
                                         End If
-                                        ProbEfficacy(Look) = NEfficacy / _markerSize
-                                        ProbFutility(Look) = NFutility / _markerSize
-                                        ProbHarm(Look) = NHarm / _markerSize
-                                        ProbHarmFutility(Look) = NHarmFutility / _markerSize
+                                        ProbEfficacy(Look) = NEfficacy / _simulationCount
+                                        ProbFutility(Look) = NFutility / _simulationCount
+                                        ProbHarm(Look) = NHarm / _simulationCount
+                                        ProbHarmFutility(Look) = NHarmFutility / _simulationCount
                                     End If
                                     RowValues(5) = FormatValue(Look, P, ProbEfficacy(Look), PropsActFormat)
                                     RowValues(7) = FormatValue(Look, P, ProbFutility(Look), PropsActFormat)
@@ -703,7 +703,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                         NHarm = 0
                                         NHarmFutility = 0
                                         If _fontSize = 1 Then
-                                            For Sim = 1 To _markerSize
+                                            For Sim = 1 To _simulationCount
                                                 If T(Del, Look - P, Sim) < ConvertZtoT(.BE.LoBndZ(Look), .df(Look)) Then
                                                     NEfficacy += 1
                                                 ElseIf T(Del, Look - P, Sim) > ConvertZtoT(.BFE.HiBndZ(Look), .df(Look)) Then
@@ -716,7 +716,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                                 End If
                                             Next Sim
                                         Else
-                                            For Sim = 1 To _markerSize
+                                            For Sim = 1 To _simulationCount
                                                 If Stopped(Sim) = 0 Then
                                                     If T(Del, Look - P, Sim) < ConvertZtoT(.BE.LoBndZ(Look), .df(Look)) Then
                                                         NEfficacy += 1
@@ -765,10 +765,10 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                                 End If
                                             Next Sim
                                         End If
-                                        ProbEfficacy(Look) = NEfficacy / _markerSize
-                                        ProbFutility(Look) = NFutility / _markerSize
-                                        ProbHarm(Look) = NHarm / _markerSize
-                                        ProbHarmFutility(Look) = NHarmFutility / _markerSize
+                                        ProbEfficacy(Look) = NEfficacy / _simulationCount
+                                        ProbFutility(Look) = NFutility / _simulationCount
+                                        ProbHarm(Look) = NHarm / _simulationCount
+                                        ProbHarmFutility(Look) = NHarmFutility / _simulationCount
                                     End If
                                     RowValues(5) = FormatValue(Look, P, ProbEfficacy(Look), PropsActFormat)
                                     RowValues(7) = FormatValue(Look, P, ProbFutility(Look), PropsActFormat)
@@ -791,7 +791,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                         If _fontSize = 1 Then
                                             ' Design case 7 counts the same way as design case 4;
                                             ' only the header text chosen above differs.
-                                            For Sim = 1 To _markerSize
+                                            For Sim = 1 To _simulationCount
                                                 If T(Del, Look - P, Sim) > ConvertZtoT(.BE.HiBndZ(Look), .df(Look)) Then
                                                     NEfficacy += 1
                                                 ElseIf T(Del, Look - P, Sim) < ConvertZtoT(.BFE.LoBndZ(Look), .df(Look)) Then
@@ -799,7 +799,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                                 End If
                                             Next Sim
                                         Else
-                                            For Sim = 1 To _markerSize
+                                            For Sim = 1 To _simulationCount
                                                 If Stopped(Sim) = 0 Then
                                                     If T(Del, Look - P, Sim) > ConvertZtoT(.BE.HiBndZ(Look), .df(Look)) Then
                                                         NEfficacy += 1
@@ -818,8 +818,8 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                                 End If
                                             Next Sim
                                         End If
-                                        ProbEfficacy(Look) = NEfficacy / _markerSize
-                                        ProbFutility(Look) = NFutility / _markerSize
+                                        ProbEfficacy(Look) = NEfficacy / _simulationCount
+                                        ProbFutility(Look) = NFutility / _simulationCount
                                     End If
                                     RowValues(5) = FormatValue(Look, P, ProbEfficacy(Look), PropsActFormat)
                                     RowValues(7) = FormatValue(Look, P, ProbFutility(Look), PropsActFormat)
@@ -830,7 +830,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                         NEfficacy = 0
                                         NFutility = 0
                                         If _fontSize = 1 Then
-                                            For Sim = 1 To _markerSize
+                                            For Sim = 1 To _simulationCount
                                                 If T(Del, Look - P, Sim) < ConvertZtoT(.BE.LoBndZ(Look), .df(Look)) Then
                                                     NEfficacy += 1
                                                 ElseIf T(Del, Look - P, Sim) > ConvertZtoT(.BFE.HiBndZ(Look), .df(Look)) Then
@@ -838,7 +838,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                                 End If
                                             Next Sim
                                         Else
-                                            For Sim = 1 To _markerSize
+                                            For Sim = 1 To _simulationCount
                                                 If Stopped(Sim) = 0 Then
                                                     If T(Del, Look - P, Sim) < ConvertZtoT(.BE.LoBndZ(Look), .df(Look)) Then
                                                         NEfficacy += 1
@@ -857,8 +857,8 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                                 End If
                                             Next Sim
                                         End If
-                                        ProbEfficacy(Look) = NEfficacy / _markerSize
-                                        ProbFutility(Look) = NFutility / _markerSize
+                                        ProbEfficacy(Look) = NEfficacy / _simulationCount
+                                        ProbFutility(Look) = NFutility / _simulationCount
                                     End If
                                     RowValues(5) = FormatValue(Look, P, ProbEfficacy(Look), PropsActFormat)
                                     RowValues(7) = FormatValue(Look, P, ProbFutility(Look), PropsActFormat)
@@ -884,7 +884,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                         NHarm = 0
                                         NHarmFutility = 0
                                         If _fontSize = 1 Then
-                                            For Sim = 1 To _markerSize
+                                            For Sim = 1 To _simulationCount
                                                 If T(Del, Look - P, Sim) > ConvertZtoT(.BE.HiBndZ(Look), .df(Look)) Then
                                                     NEfficacy += 1
                                                 ElseIf T(Del, Look - P, Sim) < ConvertZtoT(.BFE.LoBndZ(Look), .df(Look)) Then
@@ -897,7 +897,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                                 End If
                                             Next Sim
                                         Else
-                                            For Sim = 1 To _markerSize
+                                            For Sim = 1 To _simulationCount
                                                 If Stopped(Sim) = 0 Then
                                                     If T(Del, Look - P, Sim) > ConvertZtoT(.BE.HiBndZ(Look), .df(Look)) Then
                                                         NEfficacy += 1
@@ -944,10 +944,10 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                                 End If
                                             Next Sim
                                         End If
-                                        ProbEfficacy(Look) = NEfficacy / _markerSize
-                                        ProbFutility(Look) = NFutility / _markerSize
-                                        ProbHarm(Look) = NHarm / _markerSize
-                                        ProbHarmFutility(Look) = NHarmFutility / _markerSize
+                                        ProbEfficacy(Look) = NEfficacy / _simulationCount
+                                        ProbFutility(Look) = NFutility / _simulationCount
+                                        ProbHarm(Look) = NHarm / _simulationCount
+                                        ProbHarmFutility(Look) = NHarmFutility / _simulationCount
                                     End If
                                     RowValues(5) = FormatValue(Look, P, ProbEfficacy(Look), PropsActFormat)
                                     RowValues(7) = FormatValue(Look, P, ProbFutility(Look), PropsActFormat)
@@ -964,7 +964,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                         NHarm = 0
                                         NHarmFutility = 0
                                         If _fontSize = 1 Then
-                                            For Sim = 1 To _markerSize
+                                            For Sim = 1 To _simulationCount
                                                 If T(Del, Look - P, Sim) < ConvertZtoT(.BE.LoBndZ(Look), .df(Look)) Then
                                                     NEfficacy += 1
                                                 ElseIf T(Del, Look - P, Sim) > ConvertZtoT(.BFE.HiBndZ(Look), .df(Look)) Then
@@ -977,7 +977,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                                 End If
                                             Next Sim
                                         Else
-                                            For Sim = 1 To _markerSize
+                                            For Sim = 1 To _simulationCount
                                                 If Stopped(Sim) = 0 Then
                                                     If T(Del, Look - P, Sim) < ConvertZtoT(.BE.LoBndZ(Look), .df(Look)) Then
                                                         NEfficacy += 1
@@ -1024,10 +1024,10 @@ Partial Public NotInheritable Class GSOneMeanTNI
                                                 End If
                                             Next Sim
                                         End If
-                                        ProbEfficacy(Look) = NEfficacy / _markerSize
-                                        ProbFutility(Look) = NFutility / _markerSize
-                                        ProbHarm(Look) = NHarm / _markerSize
-                                        ProbHarmFutility(Look) = NHarmFutility / _markerSize
+                                        ProbEfficacy(Look) = NEfficacy / _simulationCount
+                                        ProbFutility(Look) = NFutility / _simulationCount
+                                        ProbHarm(Look) = NHarm / _simulationCount
+                                        ProbHarmFutility(Look) = NHarmFutility / _simulationCount
                                     End If
                                     RowValues(5) = FormatValue(Look, P, ProbEfficacy(Look), PropsActFormat)
                                     RowValues(7) = FormatValue(Look, P, ProbFutility(Look), PropsActFormat)

@@ -94,10 +94,10 @@ Partial Public NotInheritable Class GSOneMeanTNI
 			EnableOption9 = CInt(PanelObjects(178).V(0))
 			EnableOption10 = CInt(PanelObjects(312).V(0))
 		End If
-		_markerSize = CInt(PanelObjects(320).V(0))
+		_simulationCount = CInt(PanelObjects(320).V(0))
 		' Any marker size below 2 is replaced by 1000.
-		If _markerSize < 2 Then
-			_markerSize = 1000
+		If _simulationCount < 2 Then
+			_simulationCount = 1000
 		End If
 		_fontSize = CInt(PanelObjects(321).V(0))
 		FirstGroupCountA = CInt(PanelObjects(323).V(0))

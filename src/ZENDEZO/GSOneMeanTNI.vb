@@ -104,7 +104,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
     Private _seriesCount As Integer
     Private _pageIndex As Integer
     Private _lineWidth As Integer
-    Private _markerSize As Integer
+    Private _simulationCount As Integer
     Private _gridColumns As Integer
     ''' <summary>
     ''' PanelObjects, SectionTitles and SectionLists are Nothing until sized, like the other arrays

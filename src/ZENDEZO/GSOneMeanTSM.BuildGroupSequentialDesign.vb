@@ -95,9 +95,9 @@ Partial Public NotInheritable Class GSOneMeanTSM
 			_showCrossing = CInt(PanelObjects(312).V(0))
 		End If
 
-		GridOffset = CInt(PanelObjects(320).V(0))
+		SimulationCount = CInt(PanelObjects(320).V(0))
 		' Any value below 2 is replaced by 1000.
-		If GridOffset < 2 Then GridOffset = 1000
+		If SimulationCount < 2 Then SimulationCount = 1000
 
 		ColorIndex = CInt(PanelObjects(321).V(0))
 

@@ -6,7 +6,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 
 	''' <summary>
 	''' Simulates the remaining looks after stage look and writes one report block for each active
-	''' delta scenario. When look is below _lookCount, GridOffset replicates are drawn and boundary
+	''' delta scenario. When look is below _lookCount, SimulationCount replicates are drawn and boundary
 	''' crossings are counted for each future look. Otherwise only a header and a closing note are
 	''' written. vrow is reset to 0 for each scenario and ends as the number of rows written for the
 	''' last one.
@@ -64,19 +64,19 @@ Partial Public NotInheritable Class GSOneMeanTSM
 			Next col
 			' ArrayC(dd, rowb, i) holds the statistic of scenario dd at look look+rowb for
 			' replicate i. Index 0 of each dimension is never written.
-			ArrayC = New Double(_looks(0).NumDels, _lookCount - look, GridOffset) {}
+			ArrayC = New Double(_looks(0).NumDels, _lookCount - look, SimulationCount) {}
 			For dd = 1 To _looks(0).NumDels
 				' Scenario 1 runs only when DelDesignFlag is non-zero, and scenario 2 only when
 				' DelDataFlag is non-zero. The same skip rule appears in the counting loop and in
 				' the header-only branch, so the three must stay in step with what ArrayC holds.
 				If dd = 1 And _looks(0).DelDesignFlag = 0 Then Continue For
 				If dd = 2 And _looks(0).DelDataFlag = 0 Then Continue For
-				For i = 1 To GridOffset
+				For i = 1 To SimulationCount
 					' A progress note is written every 1000 replicates so that long runs show
 					' activity.
 					If i Mod 1000 = 0 Then
 						With Panel
-							StyleMapper.AppendLine(.RichTextBox_Notes, StringTable.ReadString(1124510) & i.ToString() & StringTable.ReadString(49839) & GridOffset.ToString() & StringTable.ReadString(37224))
+							StyleMapper.AppendLine(.RichTextBox_Notes, StringTable.ReadString(1124510) & i.ToString() & StringTable.ReadString(49839) & SimulationCount.ToString() & StringTable.ReadString(37224))
 						End With
 					End If
 					' Every replicate starts from the same nLo observed values, and only positions
@@ -177,8 +177,8 @@ Partial Public NotInheritable Class GSOneMeanTSM
 				' shared by all looks r of one scenario, so they must be created before the r loop
 				' and not inside it. The ColorIndex = 1 branches never read them.
 				If ColorIndex = 0 Then
-					TestFlag = New Integer(GridOffset) {}
-					DoneRecs = New Integer(GridOffset) {}
+					TestFlag = New Integer(SimulationCount) {}
+					DoneRecs = New Integer(SimulationCount) {}
 				End If
 				' Each array has one entry per look, 1 to _lookCount, and is fresh for each
 				' scenario. Beta1Lo comes from BE, Beta1Hi from BFE, Beta2Lo from BH, and Beta2Hi
@@ -192,7 +192,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 					If vrow = 0 Or HeaderFlag = 0 Then
 						HeaderFlag = 1
 						AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(look).Del(dd).Delta, StringTable.ReadString(181898)), 0, _output)
-						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(GridOffset, CStr(0)), 0, _output, 3)
+						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(SimulationCount, CStr(0)), 0, _output, 3)
 						AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, _output, 3)
 						PlotFrameLayout.AddBindingRules(_looks(0), _output)
 						PlotFrameLayout.WriteDesignNotes(ColorIndex, _looks(0), _output)
@@ -298,7 +298,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 										' this look, whatever happened at earlier looks. The other
 										' branch counts only replicates that have not yet stopped.
 										If ColorIndex = 1 Then
-											For ii = 1 To GridOffset
+											For ii = 1 To SimulationCount
 												' r - look maps look r to the rowb index of ArrayC;
 												' with look 1 and r 3 it reads rowb 2. Boundaries
 												' are stored on the z scale and are converted to t
@@ -306,7 +306,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 												If ArrayC(dd, r - look, ii) > ConvertZtoT(.BE.HiBndZ(r), .df(r)) Then kLoGot = kLoGot + 1
 											Next ii
 										Else
-											For ii = 1 To GridOffset
+											For ii = 1 To SimulationCount
 												If TestFlag(ii) = 0 Then
 													If ArrayC(dd, r - look, ii) > ConvertZtoT(.BE.HiBndZ(r), .df(r)) Then
 														kLoGot = kLoGot + 1
@@ -318,7 +318,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 										' This is the proportion of replicates; 230 crossings in
 										' 10000 give 0.023. Only looks after look get a value, and
 										' earlier looks keep the 0 from allocation.
-										Beta1Lo(r) = kLoGot / GridOffset
+										Beta1Lo(r) = kLoGot / SimulationCount
 									End If
 								Else
 									'lower tail
@@ -326,11 +326,11 @@ Partial Public NotInheritable Class GSOneMeanTSM
 									If r > look Then
 										kLoGot = 0
 										If ColorIndex = 1 Then
-											For ii = 1 To GridOffset
+											For ii = 1 To SimulationCount
 												If ArrayC(dd, r - look, ii) < ConvertZtoT(.BE.LoBndZ(r), .df(r)) Then kLoGot = kLoGot + 1
 											Next ii
 										Else
-											For ii = 1 To GridOffset
+											For ii = 1 To SimulationCount
 												If TestFlag(ii) = 0 Then
 													If ArrayC(dd, r - look, ii) < ConvertZtoT(.BE.LoBndZ(r), .df(r)) Then
 														kLoGot = kLoGot + 1
@@ -339,7 +339,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 												End If
 											Next ii
 										End If
-										Beta1Lo(r) = kLoGot / GridOffset
+										Beta1Lo(r) = kLoGot / SimulationCount
 									End If
 								End If
 							End With
@@ -361,7 +361,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 										If ColorIndex = 1 Then
 											' Because of the ElseIf, a replicate beyond both
 											' bounds at one look counts only for BE.
-											For ii = 1 To GridOffset
+											For ii = 1 To SimulationCount
 												If ArrayC(dd, r - look, ii) > ConvertZtoT(.BE.HiBndZ(r), .df(r)) Then
 													kLoGot = kLoGot + 1
 												ElseIf ArrayC(dd, r - look, ii) < ConvertZtoT(.BH.LoBndZ(r), .df(r)) Then
@@ -372,7 +372,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 											' BE and BH crossings keep separate flags, TestFlag
 											' and DoneRecs, so stopping on one boundary does not
 											' remove the replicate from counting on the other.
-											For ii = 1 To GridOffset
+											For ii = 1 To SimulationCount
 												If TestFlag(ii) = 0 Then
 													If ArrayC(dd, r - look, ii) > ConvertZtoT(.BE.HiBndZ(r), .df(r)) Then
 														kLoGot = kLoGot + 1
@@ -387,8 +387,8 @@ Partial Public NotInheritable Class GSOneMeanTSM
 												End If
 											Next ii
 										End If
-										Beta1Lo(r) = kLoGot / GridOffset
-										Beta2Lo(r) = kHiGot / GridOffset
+										Beta1Lo(r) = kLoGot / SimulationCount
+										Beta2Lo(r) = kHiGot / SimulationCount
 									End If
 									_rowBuffer(5) = FormatStatistic(r, look, Beta1Lo(r), _propsActFormat)
 									_rowBuffer(7) = FormatStatistic(r, look, Beta2Lo(r), _propsActFormat)
@@ -400,7 +400,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 										kLoGot = 0
 										kHiGot = 0
 										If ColorIndex = 1 Then
-											For ii = 1 To GridOffset
+											For ii = 1 To SimulationCount
 												If ArrayC(dd, r - look, ii) < ConvertZtoT(.BE.LoBndZ(r), .df(r)) Then
 													kLoGot = kLoGot + 1
 												ElseIf ArrayC(dd, r - look, ii) > ConvertZtoT(.BH.HiBndZ(r), .df(r)) Then
@@ -408,7 +408,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 												End If
 											Next ii
 										Else
-											For ii = 1 To GridOffset
+											For ii = 1 To SimulationCount
 												If TestFlag(ii) = 0 Then
 													If ArrayC(dd, r - look, ii) < ConvertZtoT(.BE.LoBndZ(r), .df(r)) Then
 														kLoGot = kLoGot + 1
@@ -423,8 +423,8 @@ Partial Public NotInheritable Class GSOneMeanTSM
 												End If
 											Next ii
 										End If
-										Beta1Lo(r) = kLoGot / GridOffset
-										Beta2Lo(r) = kHiGot / GridOffset
+										Beta1Lo(r) = kLoGot / SimulationCount
+										Beta2Lo(r) = kHiGot / SimulationCount
 									End If
 									_rowBuffer(5) = FormatStatistic(r, look, Beta1Lo(r), _propsActFormat)
 									_rowBuffer(7) = FormatStatistic(r, look, Beta2Lo(r), _propsActFormat)
@@ -442,7 +442,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 										kLoGot = 0
 										nLoGot = 0
 										If ColorIndex = 1 Then
-											For ii = 1 To GridOffset
+											For ii = 1 To SimulationCount
 												If ArrayC(dd, r - look, ii) > ConvertZtoT(.BE.HiBndZ(r), .df(r)) Then
 													kLoGot = kLoGot + 1
 												ElseIf ArrayC(dd, r - look, ii) < ConvertZtoT(.BFE.LoBndZ(r), .df(r)) Then
@@ -450,7 +450,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 												End If
 											Next ii
 										Else
-											For ii = 1 To GridOffset
+											For ii = 1 To SimulationCount
 												If TestFlag(ii) = 0 Then
 													If ArrayC(dd, r - look, ii) > ConvertZtoT(.BE.HiBndZ(r), .df(r)) Then
 														kLoGot = kLoGot + 1
@@ -478,8 +478,8 @@ Partial Public NotInheritable Class GSOneMeanTSM
 												End If
 											Next ii
 										End If
-										Beta1Lo(r) = kLoGot / GridOffset
-										Beta1Hi(r) = nLoGot / GridOffset
+										Beta1Lo(r) = kLoGot / SimulationCount
+										Beta1Hi(r) = nLoGot / SimulationCount
 									End If
 									_rowBuffer(5) = FormatStatistic(r, look, Beta1Lo(r), _propsActFormat)
 									_rowBuffer(7) = FormatStatistic(r, look, Beta1Hi(r), _propsActFormat)
@@ -491,7 +491,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 										kLoGot = 0
 										nLoGot = 0
 										If ColorIndex = 1 Then
-											For ii = 1 To GridOffset
+											For ii = 1 To SimulationCount
 												If ArrayC(dd, r - look, ii) < ConvertZtoT(.BE.LoBndZ(r), .df(r)) Then
 													kLoGot = kLoGot + 1
 												ElseIf ArrayC(dd, r - look, ii) > ConvertZtoT(.BFE.HiBndZ(r), .df(r)) Then
@@ -499,7 +499,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 												End If
 											Next ii
 										Else
-											For ii = 1 To GridOffset
+											For ii = 1 To SimulationCount
 												If TestFlag(ii) = 0 Then
 													If ArrayC(dd, r - look, ii) < ConvertZtoT(.BE.LoBndZ(r), .df(r)) Then
 														kLoGot = kLoGot + 1
@@ -520,8 +520,8 @@ Partial Public NotInheritable Class GSOneMeanTSM
 												End If
 											Next ii
 										End If
-										Beta1Lo(r) = kLoGot / GridOffset
-										Beta1Hi(r) = nLoGot / GridOffset
+										Beta1Lo(r) = kLoGot / SimulationCount
+										Beta1Hi(r) = nLoGot / SimulationCount
 									End If
 									_rowBuffer(5) = FormatStatistic(r, look, Beta1Lo(r), _propsActFormat)
 									_rowBuffer(7) = FormatStatistic(r, look, Beta1Hi(r), _propsActFormat)
@@ -549,7 +549,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 										' look one replicate adds to at most one of kLoGot and
 										' nLoGot, and to at most one of kHiGot and nHiGot.
 										If ColorIndex = 1 Then
-											For ii = 1 To GridOffset
+											For ii = 1 To SimulationCount
 												If ArrayC(dd, r - look, ii) > ConvertZtoT(.BE.HiBndZ(r), .df(r)) Then
 													kLoGot = kLoGot + 1
 												ElseIf ArrayC(dd, r - look, ii) < ConvertZtoT(.BFE.LoBndZ(r), .df(r)) Then
@@ -562,7 +562,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 												End If
 											Next ii
 										Else
-											For ii = 1 To GridOffset
+											For ii = 1 To SimulationCount
 												If TestFlag(ii) = 0 Then
 													If ArrayC(dd, r - look, ii) > ConvertZtoT(.BE.HiBndZ(r), .df(r)) Then
 														kLoGot = kLoGot + 1
@@ -617,10 +617,10 @@ Partial Public NotInheritable Class GSOneMeanTSM
 												End If
 											Next ii
 										End If
-										Beta1Lo(r) = kLoGot / GridOffset
-										Beta1Hi(r) = nLoGot / GridOffset
-										Beta2Lo(r) = kHiGot / GridOffset
-										Beta2Hi(r) = nHiGot / GridOffset
+										Beta1Lo(r) = kLoGot / SimulationCount
+										Beta1Hi(r) = nLoGot / SimulationCount
+										Beta2Lo(r) = kHiGot / SimulationCount
+										Beta2Hi(r) = nHiGot / SimulationCount
 									End If
 									_rowBuffer(5) = FormatStatistic(r, look, Beta1Lo(r), _propsActFormat)
 									_rowBuffer(7) = FormatStatistic(r, look, Beta1Hi(r), _propsActFormat)
@@ -638,7 +638,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 										kHiGot = 0
 										nHiGot = 0
 										If ColorIndex = 1 Then
-											For ii = 1 To GridOffset
+											For ii = 1 To SimulationCount
 												If ArrayC(dd, r - look, ii) < ConvertZtoT(.BE.LoBndZ(r), .df(r)) Then
 													kLoGot = kLoGot + 1
 												ElseIf ArrayC(dd, r - look, ii) > ConvertZtoT(.BFE.HiBndZ(r), .df(r)) Then
@@ -651,7 +651,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 												End If
 											Next ii
 										Else
-											For ii = 1 To GridOffset
+											For ii = 1 To SimulationCount
 												If TestFlag(ii) = 0 Then
 													If ArrayC(dd, r - look, ii) < ConvertZtoT(.BE.LoBndZ(r), .df(r)) Then
 														kLoGot = kLoGot + 1
@@ -698,10 +698,10 @@ Partial Public NotInheritable Class GSOneMeanTSM
 												End If
 											Next ii
 										End If
-										Beta1Lo(r) = kLoGot / GridOffset
-										Beta1Hi(r) = nLoGot / GridOffset
-										Beta2Lo(r) = kHiGot / GridOffset
-										Beta2Hi(r) = nHiGot / GridOffset
+										Beta1Lo(r) = kLoGot / SimulationCount
+										Beta1Hi(r) = nLoGot / SimulationCount
+										Beta2Lo(r) = kHiGot / SimulationCount
+										Beta2Hi(r) = nHiGot / SimulationCount
 									End If
 									_rowBuffer(5) = FormatStatistic(r, look, Beta1Lo(r), _propsActFormat)
 									_rowBuffer(7) = FormatStatistic(r, look, Beta1Hi(r), _propsActFormat)
@@ -721,7 +721,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 										kLoGot = 0
 										nLoGot = 0
 										If ColorIndex = 1 Then
-											For ii = 1 To GridOffset
+											For ii = 1 To SimulationCount
 												If ArrayC(dd, r - look, ii) > ConvertZtoT(.BE.HiBndZ(r), .df(r)) Then
 													kLoGot = kLoGot + 1
 												ElseIf ArrayC(dd, r - look, ii) < ConvertZtoT(.BFE.LoBndZ(r), .df(r)) Then
@@ -729,7 +729,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 												End If
 											Next ii
 										Else
-											For ii = 1 To GridOffset
+											For ii = 1 To SimulationCount
 												If TestFlag(ii) = 0 Then
 													If ArrayC(dd, r - look, ii) > ConvertZtoT(.BE.HiBndZ(r), .df(r)) Then
 														kLoGot = kLoGot + 1
@@ -750,8 +750,8 @@ Partial Public NotInheritable Class GSOneMeanTSM
 												End If
 											Next ii
 										End If
-										Beta1Lo(r) = kLoGot / GridOffset
-										Beta1Hi(r) = nLoGot / GridOffset
+										Beta1Lo(r) = kLoGot / SimulationCount
+										Beta1Hi(r) = nLoGot / SimulationCount
 									End If
 									_rowBuffer(5) = FormatStatistic(r, look, Beta1Lo(r), _propsActFormat)
 									_rowBuffer(7) = FormatStatistic(r, look, Beta1Hi(r), _propsActFormat)
@@ -763,7 +763,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 										kLoGot = 0
 										nLoGot = 0
 										If ColorIndex = 1 Then
-											For ii = 1 To GridOffset
+											For ii = 1 To SimulationCount
 												If ArrayC(dd, r - look, ii) < ConvertZtoT(.BE.LoBndZ(r), .df(r)) Then
 													kLoGot = kLoGot + 1
 												ElseIf ArrayC(dd, r - look, ii) > ConvertZtoT(.BFE.HiBndZ(r), .df(r)) Then
@@ -771,7 +771,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 												End If
 											Next ii
 										Else
-											For ii = 1 To GridOffset
+											For ii = 1 To SimulationCount
 												If TestFlag(ii) = 0 Then
 													If ArrayC(dd, r - look, ii) < ConvertZtoT(.BE.LoBndZ(r), .df(r)) Then
 														kLoGot = kLoGot + 1
@@ -792,8 +792,8 @@ Partial Public NotInheritable Class GSOneMeanTSM
 												End If
 											Next ii
 										End If
-										Beta1Lo(r) = kLoGot / GridOffset
-										Beta1Hi(r) = nLoGot / GridOffset
+										Beta1Lo(r) = kLoGot / SimulationCount
+										Beta1Hi(r) = nLoGot / SimulationCount
 									End If
 									_rowBuffer(5) = FormatStatistic(r, look, Beta1Lo(r), _propsActFormat)
 									_rowBuffer(7) = FormatStatistic(r, look, Beta1Hi(r), _propsActFormat)
@@ -818,7 +818,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 										kHiGot = 0
 										nHiGot = 0
 										If ColorIndex = 1 Then
-											For ii = 1 To GridOffset
+											For ii = 1 To SimulationCount
 												If ArrayC(dd, r - look, ii) > ConvertZtoT(.BE.HiBndZ(r), .df(r)) Then
 													kLoGot = kLoGot + 1
 												ElseIf ArrayC(dd, r - look, ii) < ConvertZtoT(.BFE.LoBndZ(r), .df(r)) Then
@@ -831,7 +831,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 												End If
 											Next ii
 										Else
-											For ii = 1 To GridOffset
+											For ii = 1 To SimulationCount
 												If TestFlag(ii) = 0 Then
 													If ArrayC(dd, r - look, ii) > ConvertZtoT(.BE.HiBndZ(r), .df(r)) Then
 														kLoGot = kLoGot + 1
@@ -878,10 +878,10 @@ Partial Public NotInheritable Class GSOneMeanTSM
 												End If
 											Next ii
 										End If
-										Beta1Lo(r) = kLoGot / GridOffset
-										Beta1Hi(r) = nLoGot / GridOffset
-										Beta2Lo(r) = kHiGot / GridOffset
-										Beta2Hi(r) = nHiGot / GridOffset
+										Beta1Lo(r) = kLoGot / SimulationCount
+										Beta1Hi(r) = nLoGot / SimulationCount
+										Beta2Lo(r) = kHiGot / SimulationCount
+										Beta2Hi(r) = nHiGot / SimulationCount
 									End If
 									_rowBuffer(5) = FormatStatistic(r, look, Beta1Lo(r), _propsActFormat)
 									_rowBuffer(7) = FormatStatistic(r, look, Beta1Hi(r), _propsActFormat)
@@ -899,7 +899,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 										kHiGot = 0
 										nHiGot = 0
 										If ColorIndex = 1 Then
-											For ii = 1 To GridOffset
+											For ii = 1 To SimulationCount
 												If ArrayC(dd, r - look, ii) < ConvertZtoT(.BE.LoBndZ(r), .df(r)) Then
 													kLoGot = kLoGot + 1
 												ElseIf ArrayC(dd, r - look, ii) > ConvertZtoT(.BFE.HiBndZ(r), .df(r)) Then
@@ -912,7 +912,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 												End If
 											Next ii
 										Else
-											For ii = 1 To GridOffset
+											For ii = 1 To SimulationCount
 												If TestFlag(ii) = 0 Then
 													If ArrayC(dd, r - look, ii) < ConvertZtoT(.BE.LoBndZ(r), .df(r)) Then
 														kLoGot = kLoGot + 1
@@ -959,10 +959,10 @@ Partial Public NotInheritable Class GSOneMeanTSM
 												End If
 											Next ii
 										End If
-										Beta1Lo(r) = kLoGot / GridOffset
-										Beta1Hi(r) = nLoGot / GridOffset
-										Beta2Lo(r) = kHiGot / GridOffset
-										Beta2Hi(r) = nHiGot / GridOffset
+										Beta1Lo(r) = kLoGot / SimulationCount
+										Beta1Hi(r) = nLoGot / SimulationCount
+										Beta2Lo(r) = kHiGot / SimulationCount
+										Beta2Hi(r) = nHiGot / SimulationCount
 									End If
 									_rowBuffer(5) = FormatStatistic(r, look, Beta1Lo(r), _propsActFormat)
 									_rowBuffer(7) = FormatStatistic(r, look, Beta1Hi(r), _propsActFormat)

@@ -110,7 +110,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 	Private UpperLimitIndex As Integer
 	Private RowIndex As Integer
 	Private ColumnIndex As Integer
-	Private GridOffset As Integer
+	Private SimulationCount As Integer
 	Private GridStep As Integer
 	Private PanelObjects() As Reporting.Reporting2.PanelObjType
 	Private SeedValue As Integer

@@ -13,7 +13,7 @@ Partial Public NotInheritable Class GSOneMeanZ
     ' d is the number of interim looks that are already analyzed
 
     Private Sub ComputeStagePower(ByVal d As Int32, ByRef QNum As Int32)
-        ' For each look after d, this simulates the Z statistic LegendPosition times per active
+        ' For each look after d, this simulates the Z statistic SimulationCount times per active
         ' scenario. It then reports, look by look, each boundary and the share of simulated trials
         ' beyond it. When d has reached _groupCount, nothing is simulated and only a header per
         ' scenario is written. QNum comes back holding the number of rows written for the last
@@ -72,7 +72,7 @@ Partial Public NotInheritable Class GSOneMeanZ
             ' Indexed as (scenario, look minus d, simulation), all from 1, so slot 0 of each
             ' dimension is unused. Look d + c1 is stored at c1, and the reporting loop reads look
             ' c3 back at c3 - d; both sides must use the same offset.
-            ReDim PrecBndrDiff(_looks(0).NumDels, _groupCount - d, LegendPosition)
+            ReDim PrecBndrDiff(_looks(0).NumDels, _groupCount - d, SimulationCount)
 
             'Simulate the test statistic of each individual at each remaining look
             For DelNum = 1 To _looks(0).NumDels
@@ -81,11 +81,11 @@ Partial Public NotInheritable Class GSOneMeanZ
                 ' reporting.
                 If DelNum = 1 And _looks(0).DelDesignFlag = 0 Then Continue For
                 If DelNum = 2 And _looks(0).DelDataFlag = 0 Then Continue For
-                For i1 = 1 To LegendPosition
+                For i1 = 1 To SimulationCount
                     ' Progress is written every 1000 simulated trials, so a run with fewer than
                     ' 1000 writes no progress line.
                     If i1 Mod 1000 = 0 Then
-                        StyleMapper.AppendLine(ParentPanel.RichTextBox_Notes, StringTable.ReadString(1124510) & i1.ToString & StringTable.ReadString(49839) & LegendPosition.ToString & StringTable.ReadString(37224))
+                        StyleMapper.AppendLine(ParentPanel.RichTextBox_Notes, StringTable.ReadString(1124510) & i1.ToString & StringTable.ReadString(49839) & SimulationCount.ToString & StringTable.ReadString(37224))
                     End If
 
                     ' Redimensioning for each simulated trial gives a fresh zeroed array, so no
@@ -156,10 +156,10 @@ Partial Public NotInheritable Class GSOneMeanZ
                 ' scenario do not carry into the data scenario. They are read only when
                 ' SelectedColumn is not 1, and they are sized only when it is 0.
                 If SelectedColumn = 0 Then
-                    ReDim Precision1NotMet(LegendPosition)
-                    ReDim Precision2NotMet(LegendPosition)
-                    ReDim Precision1NotMet3Dir(LegendPosition)
-                    ReDim Precision1MetFlg(LegendPosition)
+                    ReDim Precision1NotMet(SimulationCount)
+                    ReDim Precision2NotMet(SimulationCount)
+                    ReDim Precision1NotMet3Dir(SimulationCount)
+                    ReDim Precision1MetFlg(SimulationCount)
                 End If
 
                 ' These hold the shares for each look, indexed from 1 to _groupCount. They are
@@ -178,7 +178,7 @@ Partial Public NotInheritable Class GSOneMeanZ
                     If QNum = 0 Or HeaderFlag = 0 Then
                         HeaderFlag = 1
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(d).Del(DelNum).Delta, StringTable.ReadString(181898)), 0, _report)
-                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(LegendPosition, "0"), 0, _report, 3)
+                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(SimulationCount, "0"), 0, _report, 3)
                         AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, _report, 3)
                         PlotFrameLayout.AddBindingRules(_looks(0), _report)
                         PlotFrameLayout.WriteDesignNotes(SelectedColumn, _looks(0), _report)
@@ -308,11 +308,11 @@ Partial Public NotInheritable Class GSOneMeanZ
                                         ' trials, 200 first cross at look 2 and 150 more at look
                                         ' 3, giving 0.20 and 0.15, or 0.35 in all.
                                         If SelectedColumn = 1 Then
-                                            For c4 = 1 To LegendPosition
+                                            For c4 = 1 To SimulationCount
                                                 If PrecBndrDiff(DelNum, c3 - d, c4) > .BE.HiBndZ(c3) Then Count = Count + 1
                                             Next c4
                                         Else
-                                            For c4 = 1 To LegendPosition
+                                            For c4 = 1 To SimulationCount
                                                 If Precision1NotMet(c4) = 0 Then
                                                     If PrecBndrDiff(DelNum, c3 - d, c4) > .BE.HiBndZ(c3) Then
                                                         Count = Count + 1
@@ -323,19 +323,19 @@ Partial Public NotInheritable Class GSOneMeanZ
                                         End If
                                         ' The / operator on two integers yields a Double in Visual
                                         ' Basic, so 250 of 1000 gives 0.25 rather than 0. A
-                                        ' LegendPosition of 0 would give 0 / 0, which is NaN.
-                                        gam2PrecisBndr(c3) = Count / LegendPosition
+                                        ' SimulationCount of 0 would give 0 / 0, which is NaN.
+                                        gam2PrecisBndr(c3) = Count / SimulationCount
                                     End If
                                 Else
                                     _cells(4) = ListSamples.FormatNumberValue(TenToMissing(.BE.LoBndZ(c3)), CaptionText)
                                     If c3 > d Then
                                         Count = 0
                                         If SelectedColumn = 1 Then
-                                            For c4 = 1 To LegendPosition
+                                            For c4 = 1 To SimulationCount
                                                 If PrecBndrDiff(DelNum, c3 - d, c4) < .BE.LoBndZ(c3) Then Count = Count + 1
                                             Next c4
                                         Else
-                                            For c4 = 1 To LegendPosition
+                                            For c4 = 1 To SimulationCount
                                                 If Precision1NotMet(c4) = 0 Then
                                                     If PrecBndrDiff(DelNum, c3 - d, c4) < .BE.LoBndZ(c3) Then
                                                         Count = Count + 1
@@ -344,7 +344,7 @@ Partial Public NotInheritable Class GSOneMeanZ
                                                 End If
                                             Next c4
                                         End If
-                                        gam2PrecisBndr(c3) = Count / LegendPosition
+                                        gam2PrecisBndr(c3) = Count / SimulationCount
                                     End If
                                 End If
                             End With
@@ -361,7 +361,7 @@ Partial Public NotInheritable Class GSOneMeanZ
                                         Count = 0
                                         AllTestsFail = 0
                                         If SelectedColumn = 1 Then
-                                            For c4 = 1 To LegendPosition
+                                            For c4 = 1 To SimulationCount
                                                 ' The ElseIf keeps a trial above the efficacy bound
                                                 ' from also counting against the BH bound at the
                                                 ' same look in marginal counting.
@@ -377,7 +377,7 @@ Partial Public NotInheritable Class GSOneMeanZ
                                             ' can still be counted when it later crosses BH, and
                                             ' the reverse. Precision2NotMet is used only here and
                                             ' in the mirrored branch below.
-                                            For c4 = 1 To LegendPosition
+                                            For c4 = 1 To SimulationCount
                                                 If Precision1NotMet(c4) = 0 Then
                                                     If PrecBndrDiff(DelNum, c3 - d, c4) > .BE.HiBndZ(c3) Then
                                                         Count = Count + 1
@@ -392,8 +392,8 @@ Partial Public NotInheritable Class GSOneMeanZ
                                                 End If
                                             Next c4
                                         End If
-                                        gam2PrecisBndr(c3) = Count / LegendPosition
-                                        AMOE23(c3) = AllTestsFail / LegendPosition
+                                        gam2PrecisBndr(c3) = Count / SimulationCount
+                                        AMOE23(c3) = AllTestsFail / SimulationCount
                                     End If
                                     _cells(5) = FormatValue(c3, d, gam2PrecisBndr(c3), PropsActFormat)
                                     _cells(7) = FormatValue(c3, d, AMOE23(c3), PropsActFormat)
@@ -404,7 +404,7 @@ Partial Public NotInheritable Class GSOneMeanZ
                                         Count = 0
                                         AllTestsFail = 0
                                         If SelectedColumn = 1 Then
-                                            For c4 = 1 To LegendPosition
+                                            For c4 = 1 To SimulationCount
                                                 If PrecBndrDiff(DelNum, c3 - d, c4) < .BE.LoBndZ(c3) Then
                                                     Count = Count + 1
                                                 ElseIf PrecBndrDiff(DelNum, c3 - d, c4) > .BH.HiBndZ(c3) Then
@@ -412,7 +412,7 @@ Partial Public NotInheritable Class GSOneMeanZ
                                                 End If
                                             Next c4
                                         Else
-                                            For c4 = 1 To LegendPosition
+                                            For c4 = 1 To SimulationCount
                                                 If Precision1NotMet(c4) = 0 Then
                                                     If PrecBndrDiff(DelNum, c3 - d, c4) < .BE.LoBndZ(c3) Then
                                                         Count = Count + 1
@@ -427,8 +427,8 @@ Partial Public NotInheritable Class GSOneMeanZ
                                                 End If
                                             Next c4
                                         End If
-                                        gam2PrecisBndr(c3) = Count / LegendPosition
-                                        AMOE23(c3) = AllTestsFail / LegendPosition
+                                        gam2PrecisBndr(c3) = Count / SimulationCount
+                                        AMOE23(c3) = AllTestsFail / SimulationCount
                                     End If
                                     _cells(5) = FormatValue(c3, d, gam2PrecisBndr(c3), PropsActFormat)
                                     _cells(7) = FormatValue(c3, d, AMOE23(c3), PropsActFormat)
@@ -445,7 +445,7 @@ Partial Public NotInheritable Class GSOneMeanZ
                                         Count = 0
                                         CountM = 0
                                         If SelectedColumn = 1 Then
-                                            For c4 = 1 To LegendPosition
+                                            For c4 = 1 To SimulationCount
                                                 If PrecBndrDiff(DelNum, c3 - d, c4) > .BE.HiBndZ(c3) Then
                                                     Count = Count + 1
                                                 ElseIf PrecBndrDiff(DelNum, c3 - d, c4) < .BFE.LoBndZ(c3) Then
@@ -453,7 +453,7 @@ Partial Public NotInheritable Class GSOneMeanZ
                                                 End If
                                             Next c4
                                         Else
-                                            For c4 = 1 To LegendPosition
+                                            For c4 = 1 To SimulationCount
                                                 If Precision1NotMet(c4) = 0 Then
                                                     If PrecBndrDiff(DelNum, c3 - d, c4) > .BE.HiBndZ(c3) Then
                                                         Count = Count + 1
@@ -479,8 +479,8 @@ Partial Public NotInheritable Class GSOneMeanZ
                                                 End If
                                             Next c4
                                         End If
-                                        gam2PrecisBndr(c3) = Count / LegendPosition
-                                        AMOE22(c3) = CountM / LegendPosition
+                                        gam2PrecisBndr(c3) = Count / SimulationCount
+                                        AMOE22(c3) = CountM / SimulationCount
                                     End If
                                     _cells(5) = FormatValue(c3, d, gam2PrecisBndr(c3), PropsActFormat)
                                     _cells(7) = FormatValue(c3, d, AMOE22(c3), PropsActFormat)
@@ -491,7 +491,7 @@ Partial Public NotInheritable Class GSOneMeanZ
                                         Count = 0
                                         CountM = 0
                                         If SelectedColumn = 1 Then
-                                            For c4 = 1 To LegendPosition
+                                            For c4 = 1 To SimulationCount
                                                 If PrecBndrDiff(DelNum, c3 - d, c4) < .BE.LoBndZ(c3) Then
                                                     Count = Count + 1
                                                 ElseIf PrecBndrDiff(DelNum, c3 - d, c4) > .BFE.HiBndZ(c3) Then
@@ -499,7 +499,7 @@ Partial Public NotInheritable Class GSOneMeanZ
                                                 End If
                                             Next c4
                                         Else
-                                            For c4 = 1 To LegendPosition
+                                            For c4 = 1 To SimulationCount
                                                 If Precision1NotMet(c4) = 0 Then
                                                     If PrecBndrDiff(DelNum, c3 - d, c4) < .BE.LoBndZ(c3) Then
                                                         Count = Count + 1
@@ -518,8 +518,8 @@ Partial Public NotInheritable Class GSOneMeanZ
                                                 End If
                                             Next c4
                                         End If
-                                        gam2PrecisBndr(c3) = Count / LegendPosition
-                                        AMOE22(c3) = CountM / LegendPosition
+                                        gam2PrecisBndr(c3) = Count / SimulationCount
+                                        AMOE22(c3) = CountM / SimulationCount
                                     End If
                                     _cells(5) = FormatValue(c3, d, gam2PrecisBndr(c3), PropsActFormat)
                                     _cells(7) = FormatValue(c3, d, AMOE22(c3), PropsActFormat)
@@ -547,7 +547,7 @@ Partial Public NotInheritable Class GSOneMeanZ
                                         ' over BFH. A trial can land in one count of each pair at
                                         ' the same look.
                                         If SelectedColumn = 1 Then
-                                            For c4 = 1 To LegendPosition
+                                            For c4 = 1 To SimulationCount
                                                 If PrecBndrDiff(DelNum, c3 - d, c4) > .BE.HiBndZ(c3) Then
                                                     Count = Count + 1
                                                 ElseIf PrecBndrDiff(DelNum, c3 - d, c4) < .BFE.LoBndZ(c3) Then
@@ -560,7 +560,7 @@ Partial Public NotInheritable Class GSOneMeanZ
                                                 End If
                                             Next c4
                                         Else
-                                            For c4 = 1 To LegendPosition
+                                            For c4 = 1 To SimulationCount
                                                 ' In sequential counting the tests run in a fixed
                                                 ' order that shares one stop flag: BE first, then
                                                 ' BH, then the futility pair. A trial stopped by an
@@ -609,10 +609,10 @@ Partial Public NotInheritable Class GSOneMeanZ
                                                 End If
                                             Next c4
                                         End If
-                                        gam2PrecisBndr(c3) = Count / LegendPosition
-                                        AMOE22(c3) = CountM / LegendPosition
-                                        AMOE23(c3) = AllTestsFail / LegendPosition
-                                        gam2PrecisBndr1(c3) = LCnt / LegendPosition
+                                        gam2PrecisBndr(c3) = Count / SimulationCount
+                                        AMOE22(c3) = CountM / SimulationCount
+                                        AMOE23(c3) = AllTestsFail / SimulationCount
+                                        gam2PrecisBndr1(c3) = LCnt / SimulationCount
                                     End If
                                     _cells(5) = FormatValue(c3, d, gam2PrecisBndr(c3), PropsActFormat)
                                     _cells(7) = FormatValue(c3, d, AMOE22(c3), PropsActFormat)
@@ -632,7 +632,7 @@ Partial Public NotInheritable Class GSOneMeanZ
                                         AllTestsFail = 0
                                         LCnt = 0
                                         If SelectedColumn = 1 Then
-                                            For c4 = 1 To LegendPosition
+                                            For c4 = 1 To SimulationCount
                                                 If PrecBndrDiff(DelNum, c3 - d, c4) < .BE.LoBndZ(c3) Then
                                                     Count = Count + 1
                                                 ElseIf PrecBndrDiff(DelNum, c3 - d, c4) > .BFE.HiBndZ(c3) Then
@@ -647,7 +647,7 @@ Partial Public NotInheritable Class GSOneMeanZ
                                         Else
                                             ' These are the same order and flag rules as the
                                             ' upper-tail branch, with each comparison reversed.
-                                            For c4 = 1 To LegendPosition
+                                            For c4 = 1 To SimulationCount
                                                 If Precision1NotMet(c4) = 0 Then
                                                     If PrecBndrDiff(DelNum, c3 - d, c4) < .BE.LoBndZ(c3) Then
                                                         Count = Count + 1
@@ -689,10 +689,10 @@ Partial Public NotInheritable Class GSOneMeanZ
                                                 End If
                                             Next c4
                                         End If
-                                        gam2PrecisBndr(c3) = Count / LegendPosition
-                                        AMOE22(c3) = CountM / LegendPosition
-                                        AMOE23(c3) = AllTestsFail / LegendPosition
-                                        gam2PrecisBndr1(c3) = LCnt / LegendPosition
+                                        gam2PrecisBndr(c3) = Count / SimulationCount
+                                        AMOE22(c3) = CountM / SimulationCount
+                                        AMOE23(c3) = AllTestsFail / SimulationCount
+                                        gam2PrecisBndr1(c3) = LCnt / SimulationCount
                                     End If
                                     _cells(5) = FormatValue(c3, d, gam2PrecisBndr(c3), PropsActFormat)
                                     _cells(7) = FormatValue(c3, d, AMOE22(c3), PropsActFormat)
@@ -712,7 +712,7 @@ Partial Public NotInheritable Class GSOneMeanZ
                                         Count = 0
                                         CountM = 0
                                         If SelectedColumn = 1 Then
-                                            For c4 = 1 To LegendPosition
+                                            For c4 = 1 To SimulationCount
                                                 If PrecBndrDiff(DelNum, c3 - d, c4) > .BE.HiBndZ(c3) Then
                                                     Count = Count + 1
                                                 ElseIf PrecBndrDiff(DelNum, c3 - d, c4) < .BFE.LoBndZ(c3) Then
@@ -720,7 +720,7 @@ Partial Public NotInheritable Class GSOneMeanZ
                                                 End If
                                             Next c4
                                         Else
-                                            For c4 = 1 To LegendPosition
+                                            For c4 = 1 To SimulationCount
                                                 If Precision1NotMet(c4) = 0 Then
                                                     If PrecBndrDiff(DelNum, c3 - d, c4) > .BE.HiBndZ(c3) Then
                                                         Count = Count + 1
@@ -739,8 +739,8 @@ Partial Public NotInheritable Class GSOneMeanZ
                                                 End If
                                             Next c4
                                         End If
-                                        gam2PrecisBndr(c3) = Count / LegendPosition
-                                        AMOE22(c3) = CountM / LegendPosition
+                                        gam2PrecisBndr(c3) = Count / SimulationCount
+                                        AMOE22(c3) = CountM / SimulationCount
                                     End If
                                     _cells(5) = FormatValue(c3, d, gam2PrecisBndr(c3), PropsActFormat)
                                     _cells(7) = FormatValue(c3, d, AMOE22(c3), PropsActFormat)
@@ -751,7 +751,7 @@ Partial Public NotInheritable Class GSOneMeanZ
                                         Count = 0
                                         CountM = 0
                                         If SelectedColumn = 1 Then
-                                            For c4 = 1 To LegendPosition
+                                            For c4 = 1 To SimulationCount
                                                 If PrecBndrDiff(DelNum, c3 - d, c4) < .BE.LoBndZ(c3) Then
                                                     Count = Count + 1
                                                 ElseIf PrecBndrDiff(DelNum, c3 - d, c4) > .BFE.HiBndZ(c3) Then
@@ -759,7 +759,7 @@ Partial Public NotInheritable Class GSOneMeanZ
                                                 End If
                                             Next c4
                                         Else
-                                            For c4 = 1 To LegendPosition
+                                            For c4 = 1 To SimulationCount
                                                 If Precision1NotMet(c4) = 0 Then
                                                     If PrecBndrDiff(DelNum, c3 - d, c4) < .BE.LoBndZ(c3) Then
                                                         Count = Count + 1
@@ -778,8 +778,8 @@ Partial Public NotInheritable Class GSOneMeanZ
                                                 End If
                                             Next c4
                                         End If
-                                        gam2PrecisBndr(c3) = Count / LegendPosition
-                                        AMOE22(c3) = CountM / LegendPosition
+                                        gam2PrecisBndr(c3) = Count / SimulationCount
+                                        AMOE22(c3) = CountM / SimulationCount
                                     End If
                                     _cells(5) = FormatValue(c3, d, gam2PrecisBndr(c3), PropsActFormat)
                                     _cells(7) = FormatValue(c3, d, AMOE22(c3), PropsActFormat)
@@ -803,7 +803,7 @@ Partial Public NotInheritable Class GSOneMeanZ
                                         AllTestsFail = 0
                                         LCnt = 0
                                         If SelectedColumn = 1 Then
-                                            For c4 = 1 To LegendPosition
+                                            For c4 = 1 To SimulationCount
                                                 If PrecBndrDiff(DelNum, c3 - d, c4) > .BE.HiBndZ(c3) Then
                                                     Count = Count + 1
                                                 ElseIf PrecBndrDiff(DelNum, c3 - d, c4) < .BFE.LoBndZ(c3) Then
@@ -816,7 +816,7 @@ Partial Public NotInheritable Class GSOneMeanZ
                                                 End If
                                             Next c4
                                         Else
-                                            For c4 = 1 To LegendPosition
+                                            For c4 = 1 To SimulationCount
                                                 If Precision1NotMet(c4) = 0 Then
                                                     If PrecBndrDiff(DelNum, c3 - d, c4) > .BE.HiBndZ(c3) Then
                                                         Count = Count + 1
@@ -854,10 +854,10 @@ Partial Public NotInheritable Class GSOneMeanZ
                                                 End If
                                             Next c4
                                         End If
-                                        gam2PrecisBndr(c3) = Count / LegendPosition
-                                        AMOE22(c3) = CountM / LegendPosition
-                                        AMOE23(c3) = AllTestsFail / LegendPosition
-                                        gam2PrecisBndr1(c3) = LCnt / LegendPosition
+                                        gam2PrecisBndr(c3) = Count / SimulationCount
+                                        AMOE22(c3) = CountM / SimulationCount
+                                        AMOE23(c3) = AllTestsFail / SimulationCount
+                                        gam2PrecisBndr1(c3) = LCnt / SimulationCount
                                     End If
                                     _cells(5) = FormatValue(c3, d, gam2PrecisBndr(c3), PropsActFormat)
                                     _cells(7) = FormatValue(c3, d, AMOE22(c3), PropsActFormat)
@@ -874,7 +874,7 @@ Partial Public NotInheritable Class GSOneMeanZ
                                         AllTestsFail = 0
                                         LCnt = 0
                                         If SelectedColumn = 1 Then
-                                            For c4 = 1 To LegendPosition
+                                            For c4 = 1 To SimulationCount
                                                 If PrecBndrDiff(DelNum, c3 - d, c4) < .BE.LoBndZ(c3) Then
                                                     Count = Count + 1
                                                 ElseIf PrecBndrDiff(DelNum, c3 - d, c4) > .BFE.HiBndZ(c3) Then
@@ -887,7 +887,7 @@ Partial Public NotInheritable Class GSOneMeanZ
                                                 End If
                                             Next c4
                                         Else
-                                            For c4 = 1 To LegendPosition
+                                            For c4 = 1 To SimulationCount
                                                 If Precision1NotMet(c4) = 0 Then
                                                     If PrecBndrDiff(DelNum, c3 - d, c4) < .BE.LoBndZ(c3) Then
                                                         Count = Count + 1
@@ -925,10 +925,10 @@ Partial Public NotInheritable Class GSOneMeanZ
                                                 End If
                                             Next c4
                                         End If
-                                        gam2PrecisBndr(c3) = Count / LegendPosition
-                                        AMOE22(c3) = CountM / LegendPosition
-                                        AMOE23(c3) = AllTestsFail / LegendPosition
-                                        gam2PrecisBndr1(c3) = LCnt / LegendPosition
+                                        gam2PrecisBndr(c3) = Count / SimulationCount
+                                        AMOE22(c3) = CountM / SimulationCount
+                                        AMOE23(c3) = AllTestsFail / SimulationCount
+                                        gam2PrecisBndr1(c3) = LCnt / SimulationCount
                                     End If
                                     _cells(5) = FormatValue(c3, d, gam2PrecisBndr(c3), PropsActFormat)
                                     _cells(7) = FormatValue(c3, d, AMOE22(c3), PropsActFormat)

@@ -86,10 +86,10 @@ Partial Public NotInheritable Class GSOneMeanZ
             _hasOptionEight = CInt(_panelObjects(178).V(0))
             _hasOptionNine = CInt(_panelObjects(312).V(0))
         End If
-        LegendPosition = CInt(_panelObjects(320).V(0))
+        SimulationCount = CInt(_panelObjects(320).V(0))
         ' Any legend position below 2 is replaced by 1000.
-        If LegendPosition < 2 Then
-            LegendPosition = 1000
+        If SimulationCount < 2 Then
+            SimulationCount = 1000
         End If
         SelectedColumn = CInt(_panelObjects(321).V(0))
         _hasTitleOptionOne = CInt(_panelObjects(302).V(0))

@@ -97,7 +97,7 @@ Partial Public NotInheritable Class GSOneMeanZ
    Private TickCount As Integer
    Private GridLineCount As Integer
    Private SeriesCount As Integer
-   Private LegendPosition As Integer
+   Private SimulationCount As Integer
    Private FontSize As Integer
    Private _panelObjects As Reporting2.PanelObjType()
    Private _cells As Object()

@@ -90,9 +90,9 @@ Partial Public NotInheritable Class GSOneMeanZNI
             _showProbabilityRows = CInt(_panelObjects(312).V(0))
         End If
 
-        Right = CInt(_panelObjects(320).V(0))
+        SimulationCount = CInt(_panelObjects(320).V(0))
         ' Values below 2 fall back to 1000.
-        If Right < 2 Then Right = 1000
+        If SimulationCount < 2 Then SimulationCount = 1000
         Version = CInt(_panelObjects(321).V(0))
 
         _showTitleSummary = CInt(_panelObjects(302).V(0))

@@ -82,7 +82,7 @@ Namespace ZENDEZO
                 Next
 
                 '  Initialize Z
-                ReDim ZMat(Looks(0).NumDels, LookCount - D, Right)
+                ReDim ZMat(Looks(0).NumDels, LookCount - D, SimulationCount)
 
                 ' Delta 1 runs only when DelDesignFlag is nonzero, and delta 2 only when
                 ' DelDataFlag is nonzero. Any K above 2 always runs.
@@ -91,14 +91,14 @@ Namespace ZENDEZO
                     If K = 1 And Looks(0).DelDesignFlag = 0 Then Continue For
                     If K = 2 And Looks(0).DelDataFlag = 0 Then Continue For
 
-                    ' Right is the replicate count. Each replicate recomputes the mean from
-                    ' scratch at every remaining look, so the work grows with Right times the sum
+                    ' SimulationCount is the replicate count. Each replicate recomputes the mean from
+                    ' scratch at every remaining look, so the work grows with SimulationCount times the sum
                     ' of the remaining look sizes.
-                    For INP = 1 To Right
-                        ' A progress note is written every 1000 replicates, so runs with Right
+                    For INP = 1 To SimulationCount
+                        ' A progress note is written every 1000 replicates, so runs with SimulationCount
                         ' below 1000 show none.
                         If INP Mod 1000 = 0 Then
-                            StyleMapper.AppendLine(_panelFrm.RichTextBox_Notes, StringTable.ReadString(1124510) & INP.ToString() & StringTable.ReadString(49839) & Right.ToString() & StringTable.ReadString(37224))
+                            StyleMapper.AppendLine(_panelFrm.RichTextBox_Notes, StringTable.ReadString(1124510) & INP.ToString() & StringTable.ReadString(49839) & SimulationCount.ToString() & StringTable.ReadString(37224))
                         End If
 
                         ' The array is re-created for every replicate. The observed prefix is
@@ -193,8 +193,8 @@ Namespace ZENDEZO
                     ' delta is live under the next. They exist only when Version is 0, while the
                     ' branches that read them run for every Version other than 1.
                     If Version = 0 Then
-                        ReDim PowerJumpInd(Right)
-                        ReDim Indicator1(Right)
+                        ReDim PowerJumpInd(SimulationCount)
+                        ReDim Indicator1(SimulationCount)
                     End If
 
                     ' Proportions are reset for each delta. Rows at or before D are never
@@ -212,7 +212,7 @@ Namespace ZENDEZO
 
                             HeaderShown = 1
                             AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(Looks(D).Del(K).Delta, StringTable.ReadString(181898)), 0, ReportSink)
-                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(Right, 0), 0, ReportSink, 3)
+                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(SimulationCount, 0), 0, ReportSink, 3)
                             AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, ReportSink, 3)
                             PlotFrameLayout.AddBindingRules(Looks(0), ReportSink)
                             PlotFrameLayout.WriteDesignNotes(Version, Looks(0), ReportSink)
@@ -350,13 +350,13 @@ Namespace ZENDEZO
                                             ' proportions can add up to more than 1. Other Version
                                             ' values count a replicate only at its first crossing
                                             ' and flag it, so the values are stopping proportions
-                                            ' that add up to at most 1. Example with Right 1000:
+                                            ' that add up to at most 1. Example with SimulationCount 1000:
                                             ' 120 cross at look 2, and 300 are beyond the bound at
                                             ' look 3, of which 80 were already flagged. That gives
                                             ' 0.12 and 0.22 here, against 0.12 and 0.30 under
                                             ' Version 1.
                                             If Version = 1 Then
-                                                For INP = 1 To Right
+                                                For INP = 1 To SimulationCount
                                                     ' Row - D maps the look number to the ZMat
                                                     ' remaining-look index, so Row = D+1 reads index 1.
                                                     If ZMat(K, Row - D, INP) > .BE.HiBndZ(Row) Then
@@ -364,7 +364,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next INP
                                             Else
-                                                For INP = 1 To Right
+                                                For INP = 1 To SimulationCount
                                                     If PowerJumpInd(INP) = 0 Then
                                                         If ZMat(K, Row - D, INP) > .BE.HiBndZ(Row) Then
                                                             I = I + 1
@@ -373,20 +373,20 @@ Namespace ZENDEZO
                                                     End If
                                                 Next INP
                                             End If
-                                            PwrLoY(Row) = I / Right
+                                            PwrLoY(Row) = I / SimulationCount
                                         End If
                                     Else
                                         _rowValues(4) = ListSamples.FormatNumberValue(TenToMissing(.BE.LoBndZ(Row)), Legend)
                                         If Row > D Then
                                             I = 0
                                             If Version = 1 Then
-                                                For INP = 1 To Right
+                                                For INP = 1 To SimulationCount
                                                     If ZMat(K, Row - D, INP) < .BE.LoBndZ(Row) Then
                                                         I = I + 1
                                                     End If
                                                 Next INP
                                             Else
-                                                For INP = 1 To Right
+                                                For INP = 1 To SimulationCount
                                                     If PowerJumpInd(INP) = 0 Then
                                                         If ZMat(K, Row - D, INP) < .BE.LoBndZ(Row) Then
                                                             I = I + 1
@@ -395,7 +395,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next INP
                                             End If
-                                            PwrLoY(Row) = I / Right
+                                            PwrLoY(Row) = I / SimulationCount
                                         End If
                                     End If
                                 End With
@@ -425,7 +425,7 @@ Namespace ZENDEZO
                                             ' for at most one of the two bounds at a look, and BE
                                             ' takes precedence.
                                             If Version = 1 Then
-                                                For INP = 1 To Right
+                                                For INP = 1 To SimulationCount
                                                     If ZMat(K, Row - D, INP) > .BE.HiBndZ(Row) Then
                                                         I = I + 1
                                                     ElseIf ZMat(K, Row - D, INP) < .BH.LoBndZ(Row) Then
@@ -437,7 +437,7 @@ Namespace ZENDEZO
                                                 ' replicate that crossed BE can still be counted
                                                 ' later for BH, and the reverse also holds, but at
                                                 ' most once for each bound.
-                                                For INP = 1 To Right
+                                                For INP = 1 To SimulationCount
                                                     If PowerJumpInd(INP) = 0 Then
                                                         If ZMat(K, Row - D, INP) > .BE.HiBndZ(Row) Then
                                                             I = I + 1
@@ -452,8 +452,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next INP
                                             End If
-                                            PwrLoY(Row) = I / Right
-                                            PwrLoZ(Row) = J / Right
+                                            PwrLoY(Row) = I / SimulationCount
+                                            PwrLoZ(Row) = J / SimulationCount
                                         End If
                                         _rowValues(5) = FormatCellValue(Row, D, PwrLoY(Row), _propsFormat)
                                         _rowValues(7) = FormatCellValue(Row, D, PwrLoZ(Row), _propsFormat)
@@ -468,7 +468,7 @@ Namespace ZENDEZO
                                             J = 0
 
                                             If Version = 1 Then
-                                                For INP = 1 To Right
+                                                For INP = 1 To SimulationCount
                                                     If ZMat(K, Row - D, INP) < .BE.LoBndZ(Row) Then
                                                         I = I + 1
                                                     ElseIf ZMat(K, Row - D, INP) > .BH.HiBndZ(Row) Then
@@ -476,7 +476,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next INP
                                             Else
-                                                For INP = 1 To Right
+                                                For INP = 1 To SimulationCount
                                                     If PowerJumpInd(INP) = 0 Then
                                                         If ZMat(K, Row - D, INP) < .BE.LoBndZ(Row) Then
                                                             I = I + 1
@@ -491,8 +491,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next INP
                                             End If
-                                            PwrLoY(Row) = I / Right
-                                            PwrLoZ(Row) = J / Right
+                                            PwrLoY(Row) = I / SimulationCount
+                                            PwrLoZ(Row) = J / SimulationCount
                                         End If
                                         _rowValues(5) = FormatCellValue(Row, D, PwrLoY(Row), _propsFormat)
                                         _rowValues(7) = FormatCellValue(Row, D, PwrLoZ(Row), _propsFormat)
@@ -511,7 +511,7 @@ Namespace ZENDEZO
                                             I = 0
                                             Count2 = 0
                                             If Version = 1 Then
-                                                For INP = 1 To Right
+                                                For INP = 1 To SimulationCount
                                                     If ZMat(K, Row - D, INP) > .BE.HiBndZ(Row) Then
                                                         I = I + 1
                                                     ElseIf ZMat(K, Row - D, INP) < .BFE.LoBndZ(Row) Then
@@ -519,7 +519,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next INP
                                             Else
-                                                For INP = 1 To Right
+                                                For INP = 1 To SimulationCount
                                                     If PowerJumpInd(INP) = 0 Then
                                                         If ZMat(K, Row - D, INP) > .BE.HiBndZ(Row) Then
                                                             I = I + 1
@@ -551,8 +551,8 @@ Namespace ZENDEZO
                                             ' When Binding is not 0, Count2 can include replicates
                                             ' already stopped, so PwrLoYB is then not a stopping
                                             ' proportion.
-                                            PwrLoY(Row) = I / Right
-                                            PwrLoYB(Row) = Count2 / Right
+                                            PwrLoY(Row) = I / SimulationCount
+                                            PwrLoYB(Row) = Count2 / SimulationCount
                                         End If
                                         _rowValues(5) = FormatCellValue(Row, D, PwrLoY(Row), _propsFormat)
                                         _rowValues(7) = FormatCellValue(Row, D, PwrLoYB(Row), _propsFormat)
@@ -565,7 +565,7 @@ Namespace ZENDEZO
                                             I = 0
                                             Count2 = 0
                                             If Version = 1 Then
-                                                For INP = 1 To Right
+                                                For INP = 1 To SimulationCount
                                                     If ZMat(K, Row - D, INP) < .BE.LoBndZ(Row) Then
                                                         I = I + 1
                                                     ElseIf ZMat(K, Row - D, INP) > .BFE.HiBndZ(Row) Then
@@ -573,7 +573,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next INP
                                             Else
-                                                For INP = 1 To Right
+                                                For INP = 1 To SimulationCount
                                                     If PowerJumpInd(INP) = 0 Then
                                                         If ZMat(K, Row - D, INP) < .BE.LoBndZ(Row) Then
                                                             I = I + 1
@@ -592,8 +592,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next INP
                                             End If
-                                            PwrLoY(Row) = I / Right
-                                            PwrLoYB(Row) = Count2 / Right
+                                            PwrLoY(Row) = I / SimulationCount
+                                            PwrLoYB(Row) = Count2 / SimulationCount
                                         End If
                                         _rowValues(5) = FormatCellValue(Row, D, PwrLoY(Row), _propsFormat)
                                         _rowValues(7) = FormatCellValue(Row, D, PwrLoYB(Row), _propsFormat)
@@ -624,7 +624,7 @@ Namespace ZENDEZO
                                             ' gives the first bound precedence, but a replicate
                                             ' can count once in each pair.
                                             If Version = 1 Then
-                                                For INP = 1 To Right
+                                                For INP = 1 To SimulationCount
                                                     If ZMat(K, Row - D, INP) > .BE.HiBndZ(Row) Then
                                                         I = I + 1
                                                     ElseIf ZMat(K, Row - D, INP) < .BFE.LoBndZ(Row) Then
@@ -642,7 +642,7 @@ Namespace ZENDEZO
                                                 ' applies only to replicates still live. A replicate
                                                 ' stopped by BE at this look is not counted for BH
                                                 ' or for futility.
-                                                For INP = 1 To Right
+                                                For INP = 1 To SimulationCount
                                                     If PowerJumpInd(INP) = 0 Then
                                                         If ZMat(K, Row - D, INP) > .BE.HiBndZ(Row) Then
                                                             I = I + 1
@@ -707,10 +707,10 @@ Namespace ZENDEZO
                                             End If
                                             ' The four proportions map as follows: PwrLoY to BE,
                                             ' PwrLoYB to BFE, PwrLoZ to BH and PwrLoZB to BFH.
-                                            PwrLoY(Row) = I / Right
-                                            PwrLoYB(Row) = Count2 / Right
-                                            PwrLoZ(Row) = J / Right
-                                            PwrLoZB(Row) = Count4 / Right
+                                            PwrLoY(Row) = I / SimulationCount
+                                            PwrLoYB(Row) = Count2 / SimulationCount
+                                            PwrLoZ(Row) = J / SimulationCount
+                                            PwrLoZB(Row) = Count4 / SimulationCount
                                         End If
                                         _rowValues(5) = FormatCellValue(Row, D, PwrLoY(Row), _propsFormat)
                                         _rowValues(7) = FormatCellValue(Row, D, PwrLoYB(Row), _propsFormat)
@@ -729,7 +729,7 @@ Namespace ZENDEZO
                                             J = 0
                                             Count4 = 0
                                             If Version = 1 Then
-                                                For INP = 1 To Right
+                                                For INP = 1 To SimulationCount
                                                     If ZMat(K, Row - D, INP) < .BE.LoBndZ(Row) Then
                                                         I = I + 1
                                                     ElseIf ZMat(K, Row - D, INP) > .BFE.HiBndZ(Row) Then
@@ -742,7 +742,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next INP
                                             Else
-                                                For INP = 1 To Right
+                                                For INP = 1 To SimulationCount
                                                     If PowerJumpInd(INP) = 0 Then
                                                         If ZMat(K, Row - D, INP) < .BE.LoBndZ(Row) Then
                                                             I = I + 1
@@ -789,10 +789,10 @@ Namespace ZENDEZO
                                                     End If
                                                 Next INP
                                             End If
-                                            PwrLoY(Row) = I / Right
-                                            PwrLoYB(Row) = Count2 / Right
-                                            PwrLoZ(Row) = J / Right
-                                            PwrLoZB(Row) = Count4 / Right
+                                            PwrLoY(Row) = I / SimulationCount
+                                            PwrLoYB(Row) = Count2 / SimulationCount
+                                            PwrLoZ(Row) = J / SimulationCount
+                                            PwrLoZB(Row) = Count4 / SimulationCount
                                         End If
                                         _rowValues(5) = FormatCellValue(Row, D, PwrLoY(Row), _propsFormat)
                                         _rowValues(7) = FormatCellValue(Row, D, PwrLoYB(Row), _propsFormat)
@@ -814,7 +814,7 @@ Namespace ZENDEZO
                                             I = 0
                                             Count2 = 0
                                             If Version = 1 Then
-                                                For INP = 1 To Right
+                                                For INP = 1 To SimulationCount
                                                     If ZMat(K, Row - D, INP) > .BE.HiBndZ(Row) Then
                                                         I = I + 1
                                                     ElseIf ZMat(K, Row - D, INP) < .BFE.LoBndZ(Row) Then
@@ -822,7 +822,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next INP
                                             Else
-                                                For INP = 1 To Right
+                                                For INP = 1 To SimulationCount
                                                     If PowerJumpInd(INP) = 0 Then
                                                         If ZMat(K, Row - D, INP) > .BE.HiBndZ(Row) Then
                                                             I = I + 1
@@ -841,8 +841,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next INP
                                             End If
-                                            PwrLoY(Row) = I / Right
-                                            PwrLoYB(Row) = Count2 / Right
+                                            PwrLoY(Row) = I / SimulationCount
+                                            PwrLoYB(Row) = Count2 / SimulationCount
                                         End If
                                         _rowValues(5) = FormatCellValue(Row, D, PwrLoY(Row), _propsFormat)
                                         _rowValues(7) = FormatCellValue(Row, D, PwrLoYB(Row), _propsFormat)
@@ -853,7 +853,7 @@ Namespace ZENDEZO
                                             I = 0
                                             Count2 = 0
                                             If Version = 1 Then
-                                                For INP = 1 To Right
+                                                For INP = 1 To SimulationCount
                                                     If ZMat(K, Row - D, INP) < .BE.LoBndZ(Row) Then
                                                         I = I + 1
                                                     ElseIf ZMat(K, Row - D, INP) > .BFE.HiBndZ(Row) Then
@@ -861,7 +861,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next INP
                                             Else
-                                                For INP = 1 To Right
+                                                For INP = 1 To SimulationCount
                                                     If PowerJumpInd(INP) = 0 Then
                                                         If ZMat(K, Row - D, INP) < .BE.LoBndZ(Row) Then
                                                             I = I + 1
@@ -880,8 +880,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next INP
                                             End If
-                                            PwrLoY(Row) = I / Right
-                                            PwrLoYB(Row) = Count2 / Right
+                                            PwrLoY(Row) = I / SimulationCount
+                                            PwrLoYB(Row) = Count2 / SimulationCount
                                         End If
                                         _rowValues(5) = FormatCellValue(Row, D, PwrLoY(Row), _propsFormat)
                                         _rowValues(7) = FormatCellValue(Row, D, PwrLoYB(Row), _propsFormat)
@@ -907,7 +907,7 @@ Namespace ZENDEZO
                                             J = 0
                                             Count4 = 0
                                             If Version = 1 Then
-                                                For INP = 1 To Right
+                                                For INP = 1 To SimulationCount
                                                     If ZMat(K, Row - D, INP) > .BE.HiBndZ(Row) Then
                                                         I = I + 1
                                                     ElseIf ZMat(K, Row - D, INP) < .BFE.LoBndZ(Row) Then
@@ -920,7 +920,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next INP
                                             Else
-                                                For INP = 1 To Right
+                                                For INP = 1 To SimulationCount
                                                     If PowerJumpInd(INP) = 0 Then
                                                         If ZMat(K, Row - D, INP) > .BE.HiBndZ(Row) Then
                                                             I = I + 1
@@ -967,10 +967,10 @@ Namespace ZENDEZO
                                                     End If
                                                 Next INP
                                             End If
-                                            PwrLoY(Row) = I / Right
-                                            PwrLoYB(Row) = Count2 / Right
-                                            PwrLoZ(Row) = J / Right
-                                            PwrLoZB(Row) = Count4 / Right
+                                            PwrLoY(Row) = I / SimulationCount
+                                            PwrLoYB(Row) = Count2 / SimulationCount
+                                            PwrLoZ(Row) = J / SimulationCount
+                                            PwrLoZB(Row) = Count4 / SimulationCount
                                         End If
                                         _rowValues(5) = FormatCellValue(Row, D, PwrLoY(Row), _propsFormat)
                                         _rowValues(7) = FormatCellValue(Row, D, PwrLoYB(Row), _propsFormat)
@@ -987,7 +987,7 @@ Namespace ZENDEZO
                                             J = 0
                                             Count4 = 0
                                             If Version = 1 Then
-                                                For INP = 1 To Right
+                                                For INP = 1 To SimulationCount
                                                     If ZMat(K, Row - D, INP) < .BE.LoBndZ(Row) Then
                                                         I = I + 1
                                                     ElseIf ZMat(K, Row - D, INP) > .BFE.HiBndZ(Row) Then
@@ -1000,7 +1000,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next INP
                                             Else
-                                                For INP = 1 To Right
+                                                For INP = 1 To SimulationCount
                                                     If PowerJumpInd(INP) = 0 Then
                                                         If ZMat(K, Row - D, INP) < .BE.LoBndZ(Row) Then
                                                             I = I + 1
@@ -1047,10 +1047,10 @@ Namespace ZENDEZO
                                                     End If
                                                 Next INP
                                             End If
-                                            PwrLoY(Row) = I / Right
-                                            PwrLoYB(Row) = Count2 / Right
-                                            PwrLoZ(Row) = J / Right
-                                            PwrLoZB(Row) = Count4 / Right
+                                            PwrLoY(Row) = I / SimulationCount
+                                            PwrLoYB(Row) = Count2 / SimulationCount
+                                            PwrLoZ(Row) = J / SimulationCount
+                                            PwrLoZB(Row) = Count4 / SimulationCount
                                         End If
                                         _rowValues(5) = FormatCellValue(Row, D, PwrLoY(Row), _propsFormat)
                                         _rowValues(7) = FormatCellValue(Row, D, PwrLoYB(Row), _propsFormat)

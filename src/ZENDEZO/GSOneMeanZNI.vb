@@ -99,12 +99,12 @@ Partial Public NotInheritable Class GSOneMeanZNI
     Private _missingValue As Double
     Private Anchor As Integer
     ''' <summary>
-    ''' Inside this class, the unqualified names Left and Right refer to these fields, not to the
-    ''' string functions. Call those functions as VB.Left and VB.Right through the import alias.
+    ''' Inside this class, the unqualified name Left refers to this field, not to the
+    ''' string function. Call that function as VB.Left through the import alias.
     ''' </summary>
     Private Left As Integer
     Private Top As Integer
-    Private Right As Integer
+    Private SimulationCount As Integer
     Private Bottom As Integer
     Private _panelObjects() As Reporting2.PanelObjType
     Private _rowValues() As Object

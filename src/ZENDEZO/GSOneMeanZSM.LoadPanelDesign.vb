@@ -101,10 +101,10 @@ Namespace ZENDEZO
                 _enableNinthStage = CInt(_panelItems(312).V(0))
             End If
 
-            ToleranceDigits = CInt(_panelItems(320).V(0))
+            SimulationCount = CInt(_panelItems(320).V(0))
             ' Values below 2 are replaced by 1000, so 0, 1 and negative values never reach the
             ' later steps.
-            If ToleranceDigits < 2 Then ToleranceDigits = 1000
+            If SimulationCount < 2 Then SimulationCount = 1000
             ValueTypeIndex = CInt(_panelItems(321).V(0))
 
             _topStageOne = CInt(_panelItems(302).V(0))

@@ -5,7 +5,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
 
     ''' <summary>
     ''' Runs the simulation for look d and writes one report block for each delta case. When d &lt;
-    ''' LastIndex, each of ToleranceDigits iterations keeps the observed values from look d and
+    ''' LastIndex, each of SimulationCount iterations keeps the observed values from look d and
     ''' draws the rest of the sample. A one-sample z statistic is then found at every look after d
     ''' and compared with the boundaries. When d &gt;= LastIndex nothing is simulated, and each case
     ''' gets only a header and a note. err restarts at 0 for each delta case written and goes up by
@@ -76,7 +76,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
             Next j
             ' Sized by delta case, look offset after d and iteration. All three are read from
             ' index 1.
-            ReDim TestsResults(Looks(0).NumDels, LastIndex - d, ToleranceDigits)
+            ReDim TestsResults(Looks(0).NumDels, LastIndex - d, SimulationCount)
 
             ' Delta case 1 runs only when DelDesignFlag is non-zero, and case 2 only when
             ' DelDataFlag is non-zero; any higher case always runs. The report loops repeat the
@@ -84,11 +84,11 @@ Partial Public NotInheritable Class GSOneMeanZSM
             For k = 1 To Looks(0).NumDels
                 If k = 1 And Looks(0).DelDesignFlag = 0 Then Continue For
                 If k = 2 And Looks(0).DelDataFlag = 0 Then Continue For
-                For i = 1 To ToleranceDigits
+                For i = 1 To SimulationCount
                     ' Writes a progress note every 1000 iterations; 10,000 iterations give 10
                     ' lines in the notes box.
                     If i Mod 1000 = 0 Then
-                        StyleMapper.AppendLine(OwnerPanel.RichTextBox_Notes, StringTable.ReadString(1124510) & i.ToString & StringTable.ReadString(49839) & ToleranceDigits.ToString & StringTable.ReadString(37224))
+                        StyleMapper.AppendLine(OwnerPanel.RichTextBox_Notes, StringTable.ReadString(1124510) & i.ToString & StringTable.ReadString(49839) & SimulationCount.ToString & StringTable.ReadString(37224))
                     End If
                     ' ReDim without Preserve zeroes the sample on each iteration, so no draw
                     ' carries over from one iteration to the next.
@@ -188,10 +188,10 @@ Partial Public NotInheritable Class GSOneMeanZSM
                 ' They are cleared for each delta case. With ValueTypeIndex 1 every iteration is
                 ' tested at every look on its own, and these arrays are not read.
                 If ValueTypeIndex = 0 Then
-                    ReDim FixN(ToleranceDigits)
-                    ReDim FixN2(ToleranceDigits)
-                    ReDim count1(ToleranceDigits)
-                    ReDim HoldCounter(ToleranceDigits)
+                    ReDim FixN(SimulationCount)
+                    ReDim FixN2(SimulationCount)
+                    ReDim count1(SimulationCount)
+                    ReDim HoldCounter(SimulationCount)
                 End If
                 ' Per-look proportions. Looks up to d are never filled and stay 0.
                 ReDim LoCum(LastIndex)
@@ -207,7 +207,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
                     If (err = 0) Or (count = 0) Then
                         count = 1
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(Looks(d).Del(k).Delta, StringTable.ReadString(181898)), 0, Cursor)
-                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(ToleranceDigits, 0), 0, Cursor, 3)
+                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(SimulationCount, 0), 0, Cursor, 3)
                         AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, Cursor, 3)
                         PlotFrameLayout.AddBindingRules(Looks(0), Cursor)
                         PlotFrameLayout.WriteDesignNotes(ValueTypeIndex, Looks(0), Cursor)
@@ -332,7 +332,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                             ' Without stopping, the count is the share of all
                                             ' iterations beyond the bound at this look. The values
                                             ' across looks can therefore add up to more than 1.
-                                            For i2 = 1 To ToleranceDigits
+                                            For i2 = 1 To SimulationCount
                                                 If TestsResults(k, z - d, i2) > .BE.HiBndZ(z) Then Temp += 1
                                             Next i2
                                         Else
@@ -341,7 +341,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                             ' at looks 2 and 3 adds to look 2 only. The per-look
                                             ' values then add up to the overall share of
                                             ' iterations that crossed.
-                                            For i2 = 1 To ToleranceDigits
+                                            For i2 = 1 To SimulationCount
                                                 If FixN(i2) = 0 Then
                                                     If TestsResults(k, z - d, i2) > .BE.HiBndZ(z) Then
                                                         Temp += 1
@@ -353,7 +353,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                         ' / is floating division in Visual Basic, so the integer
                                         ' counts give a fraction. For example, 137 crossings in
                                         ' 10,000 iterations gives 0.0137.
-                                        LoCum(z) = Temp / ToleranceDigits
+                                        LoCum(z) = Temp / SimulationCount
                                     End If
                                 Else
                                     RowValues(4) = ListSamples.FormatNumberValue(TenToMissing(.BE.LoBndZ(z)), ErrorMessage)
@@ -361,11 +361,11 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                     If z > d Then
                                         Temp = 0
                                         If ValueTypeIndex = 1 Then
-                                            For i2 = 1 To ToleranceDigits
+                                            For i2 = 1 To SimulationCount
                                                 If TestsResults(k, z - d, i2) < .BE.LoBndZ(z) Then Temp += 1
                                             Next i2
                                         Else
-                                            For i2 = 1 To ToleranceDigits
+                                            For i2 = 1 To SimulationCount
                                                 If FixN(i2) = 0 Then
                                                     If TestsResults(k, z - d, i2) < .BE.LoBndZ(z) Then
                                                         Temp += 1
@@ -374,7 +374,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                                 End If
                                             Next i2
                                         End If
-                                        LoCum(z) = Temp / ToleranceDigits
+                                        LoCum(z) = Temp / SimulationCount
                                     End If
                                 End If
 
@@ -397,7 +397,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                         ' Without stopping, ElseIf keeps one iteration from
                                         ' counting for both bounds at the same look.
                                         If ValueTypeIndex = 1 Then
-                                            For i2 = 1 To ToleranceDigits
+                                            For i2 = 1 To SimulationCount
                                                 If TestsResults(k, z - d, i2) > .BE.HiBndZ(z) Then
                                                     Temp += 1
                                                 ElseIf TestsResults(k, z - d, i2) < .BH.LoBndZ(z) Then
@@ -409,7 +409,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                             ' FixN for BE and FixN2 for BH. An iteration that
                                             ' crossed BE can still be counted later against BH,
                                             ' and the reverse.
-                                            For i2 = 1 To ToleranceDigits
+                                            For i2 = 1 To SimulationCount
                                                 If FixN(i2) = 0 Then
                                                     If TestsResults(k, z - d, i2) > .BE.HiBndZ(z) Then
                                                         Temp += 1
@@ -425,8 +425,8 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                                 End If
                                             Next
                                         End If
-                                        LoCum(z) = Temp / ToleranceDigits
-                                        UpCum(z) = Temp2 / ToleranceDigits
+                                        LoCum(z) = Temp / SimulationCount
+                                        UpCum(z) = Temp2 / SimulationCount
                                     End If
 
                                     RowValues(5) = FormatCell(z, d, LoCum(z), PropsFormat)
@@ -439,7 +439,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                         Temp = 0
                                         Temp2 = 0
                                         If ValueTypeIndex = 1 Then
-                                            For i2 = 1 To ToleranceDigits
+                                            For i2 = 1 To SimulationCount
                                                 If TestsResults(k, z - d, i2) < .BE.LoBndZ(z) Then
                                                     Temp += 1
                                                 ElseIf TestsResults(k, z - d, i2) > .BH.HiBndZ(z) Then
@@ -447,7 +447,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                                 End If
                                             Next
                                         Else
-                                            For i2 = 1 To ToleranceDigits
+                                            For i2 = 1 To SimulationCount
                                                 If FixN(i2) = 0 Then
                                                     If TestsResults(k, z - d, i2) < .BE.LoBndZ(z) Then
                                                         Temp += 1
@@ -462,8 +462,8 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                                 End If
                                             Next
                                         End If
-                                        LoCum(z) = Temp / ToleranceDigits
-                                        UpCum(z) = Temp2 / ToleranceDigits
+                                        LoCum(z) = Temp / SimulationCount
+                                        UpCum(z) = Temp2 / SimulationCount
                                     End If
 
                                     RowValues(5) = FormatCell(z, d, LoCum(z), PropsFormat)
@@ -484,7 +484,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                         Temp = 0
                                         Temp1 = 0
                                         If ValueTypeIndex = 1 Then
-                                            For i2 = 1 To ToleranceDigits
+                                            For i2 = 1 To SimulationCount
                                                 If TestsResults(k, z - d, i2) > .BE.HiBndZ(z) Then
                                                     Temp += 1
                                                 ElseIf TestsResults(k, z - d, i2) < .BFE.LoBndZ(z) Then
@@ -492,7 +492,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                                 End If
                                             Next i2
                                         Else
-                                            For i2 = 1 To ToleranceDigits
+                                            For i2 = 1 To SimulationCount
                                                 If FixN(i2) = 0 Then
                                                     If TestsResults(k, z - d, i2) > .BE.HiBndZ(z) Then
                                                         Temp += 1
@@ -520,8 +520,8 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                                 End If
                                             Next i2
                                         End If
-                                        LoCum(z) = Temp / ToleranceDigits
-                                        FELoCum(z) = Temp1 / ToleranceDigits
+                                        LoCum(z) = Temp / SimulationCount
+                                        FELoCum(z) = Temp1 / SimulationCount
                                     End If
                                     RowValues(5) = FormatCell(z, d, LoCum(z), PropsFormat)
                                     RowValues(7) = FormatCell(z, d, FELoCum(z), PropsFormat)
@@ -535,7 +535,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                         Temp1 = 0
 
                                         If ValueTypeIndex = 1 Then
-                                            For i2 = 1 To ToleranceDigits
+                                            For i2 = 1 To SimulationCount
                                                 If TestsResults(k, z - d, i2) < .BE.LoBndZ(z) Then
                                                     Temp += 1
                                                 ElseIf TestsResults(k, z - d, i2) > .BFE.HiBndZ(z) Then
@@ -543,7 +543,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                                 End If
                                             Next
                                         Else
-                                            For i2 = 1 To ToleranceDigits
+                                            For i2 = 1 To SimulationCount
                                                 If FixN(i2) = 0 Then
                                                     If TestsResults(k, z - d, i2) < .BE.LoBndZ(z) Then
                                                         Temp += 1
@@ -567,8 +567,8 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                             Next i2
                                         End If
 
-                                        LoCum(z) = Temp / ToleranceDigits
-                                        FELoCum(z) = Temp1 / ToleranceDigits
+                                        LoCum(z) = Temp / SimulationCount
+                                        FELoCum(z) = Temp1 / SimulationCount
                                     End If
 
                                     RowValues(5) = FormatCell(z, d, LoCum(z), PropsFormat)
@@ -600,7 +600,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                             ' Without stopping, the E pair and the H pair are
                                             ' tested separately. Within each pair, ElseIf keeps
                                             ' one iteration from counting on both sides.
-                                            For i2 = 1 To ToleranceDigits
+                                            For i2 = 1 To SimulationCount
                                                 If TestsResults(k, z - d, i2) > .BE.HiBndZ(z) Then
                                                     Temp += 1
                                                 ElseIf TestsResults(k, z - d, i2) < .BFE.LoBndZ(z) Then
@@ -614,7 +614,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                                 End If
                                             Next i2
                                         Else
-                                            For i2 = 1 To ToleranceDigits
+                                            For i2 = 1 To SimulationCount
                                                 ' Order matters here. BE is tested first, then BH,
                                                 ' then the futility pair. Once FixN is set by one of
                                                 ' them, the later tests at this look and at every
@@ -668,10 +668,10 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                                 End If
                                             Next i2
                                         End If
-                                        LoCum(z) = Temp / ToleranceDigits
-                                        FELoCum(z) = Temp1 / ToleranceDigits
-                                        UpCum(z) = Temp2 / ToleranceDigits
-                                        FEUpCum(z) = Temp3 / ToleranceDigits
+                                        LoCum(z) = Temp / SimulationCount
+                                        FELoCum(z) = Temp1 / SimulationCount
+                                        UpCum(z) = Temp2 / SimulationCount
+                                        FEUpCum(z) = Temp3 / SimulationCount
                                     End If
 
                                     RowValues(5) = FormatCell(z, d, LoCum(z), PropsFormat)
@@ -698,7 +698,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                         ' below BE.LoBndZ or above BH.HiBndZ, and futility means
                                         ' above BFE.HiBndZ or below BFH.LoBndZ.
                                         If ValueTypeIndex = 1 Then
-                                            For i2 = 1 To ToleranceDigits
+                                            For i2 = 1 To SimulationCount
                                                 If TestsResults(k, z - d, i2) < .BE.LoBndZ(z) Then
                                                     Temp += 1
                                                 ElseIf TestsResults(k, z - d, i2) > .BFE.HiBndZ(z) Then
@@ -712,7 +712,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                                 End If
                                             Next i2
                                         Else
-                                            For i2 = 1 To ToleranceDigits
+                                            For i2 = 1 To SimulationCount
                                                 If FixN(i2) = 0 Then
                                                     If TestsResults(k, z - d, i2) < .BE.LoBndZ(z) Then
                                                         Temp += 1
@@ -754,10 +754,10 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                                 End If
                                             Next i2
                                         End If
-                                        LoCum(z) = Temp / ToleranceDigits
-                                        FELoCum(z) = Temp1 / ToleranceDigits
-                                        UpCum(z) = Temp2 / ToleranceDigits
-                                        FEUpCum(z) = Temp3 / ToleranceDigits
+                                        LoCum(z) = Temp / SimulationCount
+                                        FELoCum(z) = Temp1 / SimulationCount
+                                        UpCum(z) = Temp2 / SimulationCount
+                                        FEUpCum(z) = Temp3 / SimulationCount
                                     End If
 
                                     RowValues(5) = FormatCell(z, d, LoCum(z), PropsFormat)
@@ -781,7 +781,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                         Temp = 0
                                         Temp1 = 0
                                         If ValueTypeIndex = 1 Then
-                                            For i2 = 1 To ToleranceDigits
+                                            For i2 = 1 To SimulationCount
                                                 If TestsResults(k, z - d, i2) > .BE.HiBndZ(z) Then
                                                     Temp += 1
                                                 ElseIf TestsResults(k, z - d, i2) < .BFE.LoBndZ(z) Then
@@ -789,7 +789,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                                 End If
                                             Next i2
                                         Else
-                                            For i2 = 1 To ToleranceDigits
+                                            For i2 = 1 To SimulationCount
                                                 If FixN(i2) = 0 Then
                                                     If TestsResults(k, z - d, i2) > .BE.HiBndZ(z) Then
                                                         Temp += 1
@@ -812,8 +812,8 @@ Partial Public NotInheritable Class GSOneMeanZSM
 
                                             Next i2
                                         End If
-                                        LoCum(z) = Temp / ToleranceDigits
-                                        FELoCum(z) = Temp1 / ToleranceDigits
+                                        LoCum(z) = Temp / SimulationCount
+                                        FELoCum(z) = Temp1 / SimulationCount
 
                                     End If
                                     RowValues(5) = FormatCell(z, d, LoCum(z), PropsFormat)
@@ -828,7 +828,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                         Temp1 = 0
 
                                         If ValueTypeIndex = 1 Then
-                                            For i2 = 1 To ToleranceDigits
+                                            For i2 = 1 To SimulationCount
                                                 If TestsResults(k, z - d, i2) < .BE.LoBndZ(z) Then
                                                     Temp += 1
                                                 ElseIf TestsResults(k, z - d, i2) > .BFE.HiBndZ(z) Then
@@ -836,7 +836,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                                 End If
                                             Next
                                         Else
-                                            For i2 = 1 To ToleranceDigits
+                                            For i2 = 1 To SimulationCount
                                                 If FixN(i2) = 0 Then
                                                     If TestsResults(k, z - d, i2) < .BE.LoBndZ(z) Then
                                                         Temp += 1
@@ -860,8 +860,8 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                             Next i2
                                         End If
 
-                                        LoCum(z) = Temp / ToleranceDigits
-                                        FELoCum(z) = Temp1 / ToleranceDigits
+                                        LoCum(z) = Temp / SimulationCount
+                                        FELoCum(z) = Temp1 / SimulationCount
 
                                     End If
 
@@ -889,7 +889,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                         Temp2 = 0
                                         Temp3 = 0
                                         If ValueTypeIndex = 1 Then
-                                            For i2 = 1 To ToleranceDigits
+                                            For i2 = 1 To SimulationCount
                                                 If TestsResults(k, z - d, i2) > .BE.HiBndZ(z) Then
                                                     Temp += 1
                                                 ElseIf TestsResults(k, z - d, i2) < .BFE.LoBndZ(z) Then
@@ -902,7 +902,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                                 End If
                                             Next
                                         Else
-                                            For i2 = 1 To ToleranceDigits
+                                            For i2 = 1 To SimulationCount
                                                 If FixN(i2) = 0 Then
                                                     If TestsResults(k, z - d, i2) > .BE.HiBndZ(z) Then
                                                         Temp += 1
@@ -945,10 +945,10 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                             Next
                                         End If
 
-                                        LoCum(z) = Temp / ToleranceDigits
-                                        FELoCum(z) = Temp1 / ToleranceDigits
-                                        UpCum(z) = Temp2 / ToleranceDigits
-                                        FEUpCum(z) = Temp3 / ToleranceDigits
+                                        LoCum(z) = Temp / SimulationCount
+                                        FELoCum(z) = Temp1 / SimulationCount
+                                        UpCum(z) = Temp2 / SimulationCount
+                                        FEUpCum(z) = Temp3 / SimulationCount
 
                                     End If
 
@@ -970,7 +970,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                         Temp2 = 0
                                         Temp3 = 0
                                         If ValueTypeIndex = 1 Then
-                                            For i2 = 1 To ToleranceDigits
+                                            For i2 = 1 To SimulationCount
                                                 If TestsResults(k, z - d, i2) < .BE.LoBndZ(z) Then
                                                     Temp += 1
                                                 ElseIf TestsResults(k, z - d, i2) > .BFE.HiBndZ(z) Then
@@ -983,7 +983,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                                 End If
                                             Next i2
                                         Else
-                                            For i2 = 1 To ToleranceDigits
+                                            For i2 = 1 To SimulationCount
                                                 If FixN(i2) = 0 Then
                                                     If TestsResults(k, z - d, i2) < .BE.LoBndZ(z) Then
                                                         Temp += 1
@@ -1025,10 +1025,10 @@ Partial Public NotInheritable Class GSOneMeanZSM
                                             Next
                                         End If
 
-                                        LoCum(z) = Temp / ToleranceDigits
-                                        FELoCum(z) = Temp1 / ToleranceDigits
-                                        UpCum(z) = Temp2 / ToleranceDigits
-                                        FEUpCum(z) = Temp3 / ToleranceDigits
+                                        LoCum(z) = Temp / SimulationCount
+                                        FELoCum(z) = Temp1 / SimulationCount
+                                        UpCum(z) = Temp2 / SimulationCount
+                                        FEUpCum(z) = Temp3 / SimulationCount
                                     End If
                                     RowValues(5) = FormatCell(z, d, LoCum(z), PropsFormat)
                                     RowValues(7) = FormatCell(z, d, FELoCum(z), PropsFormat)

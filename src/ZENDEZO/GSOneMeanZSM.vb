@@ -94,7 +94,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
     Private SeedValue As Integer
     Private IterationCount As Integer
     Private MaxIterations As Integer
-    Private ToleranceDigits As Integer
+    Private SimulationCount As Integer
     Private RulerCount As Integer
     Private _panelItems() As Reporting.Reporting2.PanelObjType
     Private RowValues() As Object

@@ -103,9 +103,9 @@ Namespace ZENDEZO
                 _hasFlagH = CInt(PanelObjects(178).V(0))
                 _hasFlagI = CInt(PanelObjects(312).V(0))
             End If
-            EndColumn = CInt(PanelObjects(320).V(0))
+            SimulationCount = CInt(PanelObjects(320).V(0))
             ' A value below 2 is replaced by 1000 instead of being rejected.
-            If EndColumn < 2 Then EndColumn = 1000
+            If SimulationCount < 2 Then SimulationCount = 1000
             Width = CInt(PanelObjects(321).V(0))
             _hasFlagJ = CInt(PanelObjects(302).V(0))
             _hasFlagK = CInt(PanelObjects(303).V(0))

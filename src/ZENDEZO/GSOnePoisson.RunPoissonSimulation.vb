@@ -57,7 +57,7 @@ Partial Public NotInheritable Class GSOnePoisson
 			' NewMat(r1, st, MI) holds the statistic of replicate MI at look i + st. Example: i =
 			' 2 and Limit = 5 give st = 1..3 for looks 3..5, and look 4 is read back as NewMat(r,
 			' 4 - 2, sim).
-			ReDim NewMat(Looks(0).NumDels, Limit - i, EndColumn)
+			ReDim NewMat(Looks(0).NumDels, Limit - i, SimulationCount)
 
 			For r1 = 1 To Looks(0).NumDels
 				' Scenario 1 runs only when DelDesignFlag is set and scenario 2 only when
@@ -66,11 +66,11 @@ Partial Public NotInheritable Class GSOnePoisson
 				' checks must stay in step.
 				If r1 = 1 And Looks(0).DelDesignFlag = 0 Then GoTo a200
 				If r1 = 2 And Looks(0).DelDataFlag = 0 Then GoTo a200
-				For MI = 1 To EndColumn
-					' Progress note every 1000 replicates. With EndColumn = 2500 it appears at
+				For MI = 1 To SimulationCount
+					' Progress note every 1000 replicates. With SimulationCount = 2500 it appears at
 					' 1000 and 2000 only.
 					If MI Mod 1000 = 0 Then
-						StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, StringTable.ReadString(1124510) & MI.ToString & StringTable.ReadString(49839) & EndColumn.ToString & StringTable.ReadString(37224))
+						StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, StringTable.ReadString(1124510) & MI.ToString & StringTable.ReadString(49839) & SimulationCount.ToString & StringTable.ReadString(37224))
 					End If
 					' PB is reallocated for each replicate so no draw carries over from the
 					' previous one.
@@ -131,10 +131,10 @@ a200:
 				' scenario is counted again under the next. They are allocated only for Width = 0,
 				' because the Width = 1 branches never read them.
 				If Width = 0 Then
-					ReDim IsSig1(EndColumn)
-					ReDim IsSig2(EndColumn)
-					ReDim IsSig3(EndColumn)
-					ReDim IsSig4(EndColumn)
+					ReDim IsSig1(SimulationCount)
+					ReDim IsSig2(SimulationCount)
+					ReDim IsSig3(SimulationCount)
+					ReDim IsSig4(SimulationCount)
 				End If
 
 				ReDim p1(Limit)
@@ -150,7 +150,7 @@ a200:
 					If k = 0 Or flag = 0 Then
 						flag = 1
 						AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(Looks(i).Del(r).Delta, StringTable.ReadString(181898)), 0, Report)
-						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(EndColumn, 0), 0, Report, 3)
+						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(SimulationCount, 0), 0, Report, 3)
 						AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, Report, 3)
 						PlotFrameLayout.AddBindingRules(Looks(0), Report)
 						PlotFrameLayout.WriteDesignNotes(Width, Looks(0), Report)
@@ -257,13 +257,13 @@ a200:
 										' several looks. Otherwise the IsSig flags let a replicate
 										' count only at the first look where it crosses.
 										If Width = 1 Then
-											For sim = 1 To EndColumn
+											For sim = 1 To SimulationCount
 												If NewMat(r, StudY - i, sim) > .BE.HiBndZ(StudY) Then
 													k1 = k1 + 1
 												End If
 											Next sim
 										Else
-											For sim = 1 To EndColumn
+											For sim = 1 To SimulationCount
 												If IsSig1(sim) = 0 Then
 													If NewMat(r, StudY - i, sim) > .BE.HiBndZ(StudY) Then
 														k1 = k1 + 1
@@ -275,21 +275,21 @@ a200:
 										' The proportion is over all replicates, including those
 										' that stopped earlier. For looks up to i it stays 0,
 										' because ReDim zeroes p1 and this line is not reached.
-										' EndColumn must be above zero.
-										p1(StudY) = k1 / EndColumn
+										' SimulationCount must be above zero.
+										p1(StudY) = k1 / SimulationCount
 									End If
 								Else
 									Row(4) = ListSamples.FormatNumberValue(TenToMissing(.BE.LoBndZ(StudY)), Description)
 									If StudY > i Then
 										k1 = 0
 										If Width = 1 Then
-											For sim = 1 To EndColumn
+											For sim = 1 To SimulationCount
 												If NewMat(r, StudY - i, sim) < .BE.LoBndZ(StudY) Then
 													k1 = k1 + 1
 												End If
 											Next sim
 										Else
-											For sim = 1 To EndColumn
+											For sim = 1 To SimulationCount
 												If IsSig1(sim) = 0 Then
 													If NewMat(r, StudY - i, sim) < .BE.LoBndZ(StudY) Then
 														k1 = k1 + 1
@@ -298,7 +298,7 @@ a200:
 												End If
 											Next sim
 										End If
-										p1(StudY) = k1 / EndColumn
+										p1(StudY) = k1 / SimulationCount
 									End If
 								End If
 							End With
@@ -318,7 +318,7 @@ a200:
 										k1 = 0
 										k2 = 0
 										If Width = 1 Then
-											For sim = 1 To EndColumn
+											For sim = 1 To SimulationCount
 												If NewMat(r, StudY - i, sim) > .BE.HiBndZ(StudY) Then
 													k1 = k1 + 1
 												ElseIf NewMat(r, StudY - i, sim) < .BH.LoBndZ(StudY) Then
@@ -326,7 +326,7 @@ a200:
 												End If
 											Next sim
 										Else
-											For sim = 1 To EndColumn
+											For sim = 1 To SimulationCount
 												If IsSig1(sim) = 0 Then
 													If NewMat(r, StudY - i, sim) > .BE.HiBndZ(StudY) Then
 														k1 = k1 + 1
@@ -342,8 +342,8 @@ a200:
 												End If
 											Next sim
 										End If
-										p1(StudY) = k1 / EndColumn
-										p2(StudY) = k2 / EndColumn
+										p1(StudY) = k1 / SimulationCount
+										p2(StudY) = k2 / SimulationCount
 									End If
 									Row(5) = FormatNext(StudY, i, p1(StudY), PropsActFormat)
 									Row(7) = FormatNext(StudY, i, p2(StudY), PropsActFormat)
@@ -354,7 +354,7 @@ a200:
 										k1 = 0
 										k2 = 0
 										If Width = 1 Then
-											For sim = 1 To EndColumn
+											For sim = 1 To SimulationCount
 												If NewMat(r, StudY - i, sim) < .BE.LoBndZ(StudY) Then
 													k1 = k1 + 1
 												ElseIf NewMat(r, StudY - i, sim) > .BH.HiBndZ(StudY) Then
@@ -362,7 +362,7 @@ a200:
 												End If
 											Next sim
 										Else
-											For sim = 1 To EndColumn
+											For sim = 1 To SimulationCount
 												If IsSig1(sim) = 0 Then
 													If NewMat(r, StudY - i, sim) < .BE.LoBndZ(StudY) Then
 														k1 = k1 + 1
@@ -378,8 +378,8 @@ a200:
 												End If
 											Next sim
 										End If
-										p1(StudY) = k1 / EndColumn
-										p2(StudY) = k2 / EndColumn
+										p1(StudY) = k1 / SimulationCount
+										p2(StudY) = k2 / SimulationCount
 									End If
 									Row(5) = FormatNext(StudY, i, p1(StudY), PropsActFormat)
 									Row(7) = FormatNext(StudY, i, p2(StudY), PropsActFormat)
@@ -396,7 +396,7 @@ a200:
 										k1 = 0
 										k3 = 0
 										If Width = 1 Then
-											For sim = 1 To EndColumn
+											For sim = 1 To SimulationCount
 												' ElseIf: a replicate beyond both boundaries at one
 												' look counts as efficacy only.
 												If NewMat(r, StudY - i, sim) > .BE.HiBndZ(StudY) Then
@@ -406,7 +406,7 @@ a200:
 												End If
 											Next sim
 										Else
-											For sim = 1 To EndColumn
+											For sim = 1 To SimulationCount
 												If IsSig1(sim) = 0 Then
 													If NewMat(r, StudY - i, sim) > .BE.HiBndZ(StudY) Then
 														k1 = k1 + 1
@@ -431,8 +431,8 @@ a200:
 												End If
 											Next sim
 										End If
-										p1(StudY) = k1 / EndColumn
-										p3(StudY) = k3 / EndColumn
+										p1(StudY) = k1 / SimulationCount
+										p3(StudY) = k3 / SimulationCount
 									End If
 									Row(5) = FormatNext(StudY, i, p1(StudY), PropsActFormat)
 									Row(7) = FormatNext(StudY, i, p3(StudY), PropsActFormat)
@@ -443,7 +443,7 @@ a200:
 										k1 = 0
 										k3 = 0
 										If Width = 1 Then
-											For sim = 1 To EndColumn
+											For sim = 1 To SimulationCount
 												If NewMat(r, StudY - i, sim) < .BE.LoBndZ(StudY) Then
 													k1 = k1 + 1
 												ElseIf NewMat(r, StudY - i, sim) > .BFE.HiBndZ(StudY) Then
@@ -451,7 +451,7 @@ a200:
 												End If
 											Next sim
 										Else
-											For sim = 1 To EndColumn
+											For sim = 1 To SimulationCount
 												If IsSig1(sim) = 0 Then
 													If NewMat(r, StudY - i, sim) < .BE.LoBndZ(StudY) Then
 														k1 = k1 + 1
@@ -470,8 +470,8 @@ a200:
 												End If
 											Next sim
 										End If
-										p1(StudY) = k1 / EndColumn
-										p3(StudY) = k3 / EndColumn
+										p1(StudY) = k1 / SimulationCount
+										p3(StudY) = k3 / SimulationCount
 									End If
 									Row(5) = FormatNext(StudY, i, p1(StudY), PropsActFormat)
 									Row(7) = FormatNext(StudY, i, p3(StudY), PropsActFormat)
@@ -493,7 +493,7 @@ a200:
 										k2 = 0
 										k4 = 0
 										If Width = 1 Then
-											For sim = 1 To EndColumn
+											For sim = 1 To SimulationCount
 												If NewMat(r, StudY - i, sim) > .BE.HiBndZ(StudY) Then
 													k1 = k1 + 1
 												ElseIf NewMat(r, StudY - i, sim) < .BFE.LoBndZ(StudY) Then
@@ -511,7 +511,7 @@ a200:
 											' the order efficacy, harm, futility. Reordering these
 											' blocks changes which count a replicate lands in when
 											' it lies beyond two boundaries at the same look.
-											For sim = 1 To EndColumn
+											For sim = 1 To SimulationCount
 												If IsSig1(sim) = 0 Then
 													If NewMat(r, StudY - i, sim) > .BE.HiBndZ(StudY) Then
 														k1 = k1 + 1
@@ -565,10 +565,10 @@ a200:
 												End If
 											Next sim
 										End If
-										p1(StudY) = k1 / EndColumn
-										p3(StudY) = k3 / EndColumn
-										p2(StudY) = k2 / EndColumn
-										p4(StudY) = k4 / EndColumn
+										p1(StudY) = k1 / SimulationCount
+										p3(StudY) = k3 / SimulationCount
+										p2(StudY) = k2 / SimulationCount
+										p4(StudY) = k4 / SimulationCount
 									End If
 									Row(5) = FormatNext(StudY, i, p1(StudY), PropsActFormat)
 									Row(7) = FormatNext(StudY, i, p3(StudY), PropsActFormat)
@@ -585,7 +585,7 @@ a200:
 										k2 = 0
 										k4 = 0
 										If Width = 1 Then
-											For sim = 1 To EndColumn
+											For sim = 1 To SimulationCount
 												If NewMat(r, StudY - i, sim) < .BE.LoBndZ(StudY) Then
 													k1 = k1 + 1
 												ElseIf NewMat(r, StudY - i, sim) > .BFE.HiBndZ(StudY) Then
@@ -598,7 +598,7 @@ a200:
 												End If
 											Next sim
 										Else
-											For sim = 1 To EndColumn
+											For sim = 1 To SimulationCount
 												If IsSig1(sim) = 0 Then
 													If NewMat(r, StudY - i, sim) < .BE.LoBndZ(StudY) Then
 														k1 = k1 + 1
@@ -645,10 +645,10 @@ a200:
 												End If
 											Next sim
 										End If
-										p1(StudY) = k1 / EndColumn
-										p3(StudY) = k3 / EndColumn
-										p2(StudY) = k2 / EndColumn
-										p4(StudY) = k4 / EndColumn
+										p1(StudY) = k1 / SimulationCount
+										p3(StudY) = k3 / SimulationCount
+										p2(StudY) = k2 / SimulationCount
+										p4(StudY) = k4 / SimulationCount
 									End If
 									Row(5) = FormatNext(StudY, i, p1(StudY), PropsActFormat)
 									Row(7) = FormatNext(StudY, i, p3(StudY), PropsActFormat)
@@ -667,7 +667,7 @@ a200:
 										k1 = 0
 										k3 = 0
 										If Width = 1 Then
-											For sim = 1 To EndColumn
+											For sim = 1 To SimulationCount
 												If NewMat(r, StudY - i, sim) > .BE.HiBndZ(StudY) Then
 													k1 = k1 + 1
 												ElseIf NewMat(r, StudY - i, sim) < .BFE.LoBndZ(StudY) Then
@@ -675,7 +675,7 @@ a200:
 												End If
 											Next sim
 										Else
-											For sim = 1 To EndColumn
+											For sim = 1 To SimulationCount
 												If IsSig1(sim) = 0 Then
 													If NewMat(r, StudY - i, sim) > .BE.HiBndZ(StudY) Then
 														k1 = k1 + 1
@@ -694,8 +694,8 @@ a200:
 												End If
 											Next sim
 										End If
-										p1(StudY) = k1 / EndColumn
-										p3(StudY) = k3 / EndColumn
+										p1(StudY) = k1 / SimulationCount
+										p3(StudY) = k3 / SimulationCount
 									End If
 									Row(5) = FormatNext(StudY, i, p1(StudY), PropsActFormat)
 									Row(7) = FormatNext(StudY, i, p3(StudY), PropsActFormat)
@@ -706,7 +706,7 @@ a200:
 										k1 = 0
 										k3 = 0
 										If Width = 1 Then
-											For sim = 1 To EndColumn
+											For sim = 1 To SimulationCount
 												If NewMat(r, StudY - i, sim) < .BE.LoBndZ(StudY) Then
 													k1 = k1 + 1
 												ElseIf NewMat(r, StudY - i, sim) > .BFE.HiBndZ(StudY) Then
@@ -714,7 +714,7 @@ a200:
 												End If
 											Next sim
 										Else
-											For sim = 1 To EndColumn
+											For sim = 1 To SimulationCount
 												If IsSig1(sim) = 0 Then
 													If NewMat(r, StudY - i, sim) < .BE.LoBndZ(StudY) Then
 														k1 = k1 + 1
@@ -733,8 +733,8 @@ a200:
 												End If
 											Next sim
 										End If
-										p1(StudY) = k1 / EndColumn
-										p3(StudY) = k3 / EndColumn
+										p1(StudY) = k1 / SimulationCount
+										p3(StudY) = k3 / SimulationCount
 									End If
 									Row(5) = FormatNext(StudY, i, p1(StudY), PropsActFormat)
 									Row(7) = FormatNext(StudY, i, p3(StudY), PropsActFormat)
@@ -756,7 +756,7 @@ a200:
 										k2 = 0
 										k4 = 0
 										If Width = 1 Then
-											For sim = 1 To EndColumn
+											For sim = 1 To SimulationCount
 												If NewMat(r, StudY - i, sim) > .BE.HiBndZ(StudY) Then
 													k1 = k1 + 1
 												ElseIf NewMat(r, StudY - i, sim) < .BFE.LoBndZ(StudY) Then
@@ -769,7 +769,7 @@ a200:
 												End If
 											Next sim
 										Else
-											For sim = 1 To EndColumn
+											For sim = 1 To SimulationCount
 												If IsSig1(sim) = 0 Then
 													If NewMat(r, StudY - i, sim) > .BE.HiBndZ(StudY) Then
 														k1 = k1 + 1
@@ -816,10 +816,10 @@ a200:
 												End If
 											Next sim
 										End If
-										p1(StudY) = k1 / EndColumn
-										p3(StudY) = k3 / EndColumn
-										p2(StudY) = k2 / EndColumn
-										p4(StudY) = k4 / EndColumn
+										p1(StudY) = k1 / SimulationCount
+										p3(StudY) = k3 / SimulationCount
+										p2(StudY) = k2 / SimulationCount
+										p4(StudY) = k4 / SimulationCount
 									End If
 									Row(5) = FormatNext(StudY, i, p1(StudY), PropsActFormat)
 									Row(7) = FormatNext(StudY, i, p3(StudY), PropsActFormat)
@@ -836,7 +836,7 @@ a200:
 										k2 = 0
 										k4 = 0
 										If Width = 1 Then
-											For sim = 1 To EndColumn
+											For sim = 1 To SimulationCount
 												If NewMat(r, StudY - i, sim) < .BE.LoBndZ(StudY) Then
 													k1 = k1 + 1
 												ElseIf NewMat(r, StudY - i, sim) > .BFE.HiBndZ(StudY) Then
@@ -849,7 +849,7 @@ a200:
 												End If
 											Next sim
 										Else
-											For sim = 1 To EndColumn
+											For sim = 1 To SimulationCount
 												If IsSig1(sim) = 0 Then
 													If NewMat(r, StudY - i, sim) < .BE.LoBndZ(StudY) Then
 														k1 = k1 + 1
@@ -896,10 +896,10 @@ a200:
 												End If
 											Next sim
 										End If
-										p1(StudY) = k1 / EndColumn
-										p3(StudY) = k3 / EndColumn
-										p2(StudY) = k2 / EndColumn
-										p4(StudY) = k4 / EndColumn
+										p1(StudY) = k1 / SimulationCount
+										p3(StudY) = k3 / SimulationCount
+										p2(StudY) = k2 / SimulationCount
+										p4(StudY) = k4 / SimulationCount
 									End If
 									Row(5) = FormatNext(StudY, i, p1(StudY), PropsActFormat)
 									Row(7) = FormatNext(StudY, i, p3(StudY), PropsActFormat)

@@ -166,7 +166,7 @@ Partial Public NotInheritable Class GSOnePoisson
     Private EndRow As Integer
     'TOTAL number of SUBJECTS from HOM spear alpha beta part of Validation
     Private StartColumn As Integer                 'number of simulations spearman correlations part of Validation
-    Private EndColumn As Integer                 'number of times an error condition is created during a probability calculation
+    Private SimulationCount As Integer
     Private PageCount As Integer
     Private PanelObjects() As Reporting.Reporting2.PanelObjType     'type of panel objects on a frame
     ''' <summary>

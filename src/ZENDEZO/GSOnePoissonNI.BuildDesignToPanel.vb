@@ -123,10 +123,10 @@ Partial Public NotInheritable Class GSOnePoissonNI
 			_emitBoundaryH = _panelObjects(312).V(0)
 		End If
 
-		GridCount = _panelObjects(320).V(0)
+		SimulationCount = _panelObjects(320).V(0)
 		' A grid size of 0 or 1 is replaced by 1000 points.
-		If GridCount < 2 Then
-			GridCount = 1000
+		If SimulationCount < 2 Then
+			SimulationCount = 1000
 		End If
 
 		Index = _panelObjects(321).V(0)

@@ -70,19 +70,19 @@ Namespace ZENDEZO
                 ' deletion, remaining-look and replicate indices all run from 1. The whole array
                 ' is filled before any report output, and the counting below only reads the stored
                 ' statistics.
-                PE1tySave = New Double(_looks(0).NumDels, _lookCount - GS, GridCount) {}
+                PE1tySave = New Double(_looks(0).NumDels, _lookCount - GS, SimulationCount) {}
 
                 For DelIdx = 1 To _looks(0).NumDels
                     'if this deletion isn't turned on, then go to next one
                     If DelIdx = 1 And _looks(0).DelDesignFlag = 0 Then Continue For
                     If DelIdx = 2 And _looks(0).DelDataFlag = 0 Then Continue For
-                    For k = 1 To GridCount
+                    For k = 1 To SimulationCount
 
                         ' Progress goes to the notes box every 1000 replicates. For example,
-                        ' GridCount = 5000 posts five lines per enabled scenario.
+                        ' SimulationCount = 5000 posts five lines per enabled scenario.
                         If k Mod 1000 = 0 Then
                             With _panelForm
-                                StyleMapper.AppendLine(.RichTextBox_Notes, StringTable.ReadString(1124510) & k.ToString() & StringTable.ReadString(49839) & GridCount.ToString() & StringTable.ReadString(37224))
+                                StyleMapper.AppendLine(.RichTextBox_Notes, StringTable.ReadString(1124510) & k.ToString() & StringTable.ReadString(49839) & SimulationCount.ToString() & StringTable.ReadString(37224))
                             End With
                         End If
 
@@ -145,10 +145,10 @@ Namespace ZENDEZO
                     ' so stops recorded under one scenario never carry into the next. The flags
                     ' are only read when Index isn't 1.
                     If Index = 0 Then
-                        UnEx = New Integer(GridCount) {}
-                        UnSt = New Integer(GridCount) {}
-                        UnExcum = New Integer(GridCount) {}
-                        UnStcum = New Integer(GridCount) {}
+                        UnEx = New Integer(SimulationCount) {}
+                        UnSt = New Integer(SimulationCount) {}
+                        UnExcum = New Integer(SimulationCount) {}
+                        UnStcum = New Integer(SimulationCount) {}
                     End If
 
                     ' These hold per-look proportions for looks 1 to _lookCount. Entries for looks
@@ -167,7 +167,7 @@ Namespace ZENDEZO
                         If RowMax = 0 Or RowOut = 0 Then
                             RowOut = 1
                             AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(GS).Del(i).Delta, StringTable.ReadString(181898)), 0, _report)
-                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(GridCount, 0), 0, _report, 3)
+                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(SimulationCount, 0), 0, _report, 3)
                             AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, _report, 3)
                             PlotFrameLayout.AddBindingRules(_looks(0), _report)
                             PlotFrameLayout.WriteDesignNotes(Index, _looks(0), _report)
@@ -305,7 +305,7 @@ Namespace ZENDEZO
                                                 ' replicate that stays beyond it counts again at
                                                 ' every later look. These per-look values need not
                                                 ' sum to at most 1.
-                                                For SampleSize = 1 To GridCount
+                                                For SampleSize = 1 To SimulationCount
                                                     ' The comparison is strict, so a statistic exactly
                                                     ' on the boundary does not count as a crossing. The
                                                     ' same holds for every boundary test below.
@@ -320,7 +320,7 @@ Namespace ZENDEZO
                                                 ' 300 of 10000 replicates crossing at look 3 and 200
                                                 ' new ones at look 4 give 0.03 and 0.02, for 0.05 in
                                                 ' total.
-                                                For SampleSize = 1 To GridCount
+                                                For SampleSize = 1 To SimulationCount
                                                     If UnEx(SampleSize) = 0 Then
                                                         If PE1tySave(i, j - GS, SampleSize) > .BE.HiBndZ(j) Then
                                                             NumReps = NumReps + 1
@@ -329,11 +329,11 @@ Namespace ZENDEZO
                                                     End If
                                                 Next SampleSize
                                             End If
-                                            ' The count is divided by the full GridCount, not by
+                                            ' The count is divided by the full SimulationCount, not by
                                             ' the replicates still running, so every proportion is
                                             ' a share of all replicates. Example: 150 crossings
                                             ' out of 10000 gives 0.015.
-                                            PCount1ty(j) = CDbl(NumReps) / CDbl(GridCount)
+                                            PCount1ty(j) = CDbl(NumReps) / CDbl(SimulationCount)
                                         End If
                                     Else
                                         ' Any AlternativeHypo other than 2 uses the lower efficacy
@@ -342,11 +342,11 @@ Namespace ZENDEZO
                                         If j > GS Then
                                             NumReps = 0
                                             If Index = 1 Then
-                                                For SampleSize = 1 To GridCount
+                                                For SampleSize = 1 To SimulationCount
                                                     If PE1tySave(i, j - GS, SampleSize) < .BE.LoBndZ(j) Then NumReps = NumReps + 1
                                                 Next SampleSize
                                             Else
-                                                For SampleSize = 1 To GridCount
+                                                For SampleSize = 1 To SimulationCount
                                                     If UnEx(SampleSize) = 0 Then
                                                         If PE1tySave(i, j - GS, SampleSize) < .BE.LoBndZ(j) Then
                                                             NumReps = NumReps + 1
@@ -355,7 +355,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next SampleSize
                                             End If
-                                            PCount1ty(j) = CDbl(NumReps) / CDbl(GridCount)
+                                            PCount1ty(j) = CDbl(NumReps) / CDbl(SimulationCount)
                                         End If
                                     End If
                                     _rowBuffer(5) = FormatStageValue(j, GS, PCount1ty(j), _propsActFormat)
@@ -375,7 +375,7 @@ Namespace ZENDEZO
                                                 ' ElseIf gives efficacy priority. A statistic beyond
                                                 ' both boundaries at the same look counts only as
                                                 ' efficacy.
-                                                For SampleSize = 1 To GridCount
+                                                For SampleSize = 1 To SimulationCount
                                                     If PE1tySave(i, j - GS, SampleSize) > .BE.HiBndZ(j) Then
                                                         NumReps = NumReps + 1
                                                     ElseIf PE1tySave(i, j - GS, SampleSize) < .BH.LoBndZ(j) Then
@@ -388,7 +388,7 @@ Namespace ZENDEZO
                                                 ' efficacy at an earlier look is still counted once
                                                 ' when it later crosses the harm boundary, and the
                                                 ' reverse also holds.
-                                                For SampleSize = 1 To GridCount
+                                                For SampleSize = 1 To SimulationCount
                                                     If UnEx(SampleSize) = 0 Then
                                                         If PE1tySave(i, j - GS, SampleSize) > .BE.HiBndZ(j) Then
                                                             NumReps = NumReps + 1
@@ -403,8 +403,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next SampleSize
                                             End If
-                                            PCount1ty(j) = CDbl(NumReps) / CDbl(GridCount)
-                                            PCounth1ty(j) = CDbl(NumberHCs) / CDbl(GridCount)
+                                            PCount1ty(j) = CDbl(NumReps) / CDbl(SimulationCount)
+                                            PCounth1ty(j) = CDbl(NumberHCs) / CDbl(SimulationCount)
                                         End If
                                         _rowBuffer(5) = FormatStageValue(j, GS, PCount1ty(j), _propsActFormat)
                                         _rowBuffer(7) = FormatStageValue(j, GS, PCounth1ty(j), _propsActFormat)
@@ -418,7 +418,7 @@ Namespace ZENDEZO
                                             NumReps = 0
                                             NumberHCs = 0
                                             If Index = 1 Then
-                                                For SampleSize = 1 To GridCount
+                                                For SampleSize = 1 To SimulationCount
                                                     If PE1tySave(i, j - GS, SampleSize) < .BE.LoBndZ(j) Then
                                                         NumReps = NumReps + 1
                                                     ElseIf PE1tySave(i, j - GS, SampleSize) > .BH.HiBndZ(j) Then
@@ -426,7 +426,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next SampleSize
                                             Else
-                                                For SampleSize = 1 To GridCount
+                                                For SampleSize = 1 To SimulationCount
                                                     If UnEx(SampleSize) = 0 Then
                                                         If PE1tySave(i, j - GS, SampleSize) < .BE.LoBndZ(j) Then
                                                             NumReps = NumReps + 1
@@ -441,8 +441,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next SampleSize
                                             End If
-                                            PCount1ty(j) = CDbl(NumReps) / CDbl(GridCount)
-                                            PCounth1ty(j) = CDbl(NumberHCs) / CDbl(GridCount)
+                                            PCount1ty(j) = CDbl(NumReps) / CDbl(SimulationCount)
+                                            PCounth1ty(j) = CDbl(NumberHCs) / CDbl(SimulationCount)
                                         End If
                                         _rowBuffer(5) = FormatStageValue(j, GS, PCount1ty(j), _propsActFormat)
                                         _rowBuffer(7) = FormatStageValue(j, GS, PCounth1ty(j), _propsActFormat)
@@ -459,7 +459,7 @@ Namespace ZENDEZO
                                             NumReps = 0
                                             NumberFRSs = 0
                                             If Index = 1 Then
-                                                For SampleSize = 1 To GridCount
+                                                For SampleSize = 1 To SimulationCount
                                                     If PE1tySave(i, j - GS, SampleSize) > .BE.HiBndZ(j) Then
                                                         NumReps = NumReps + 1
                                                     ElseIf PE1tySave(i, j - GS, SampleSize) < .BFE.LoBndZ(j) Then
@@ -467,7 +467,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next SampleSize
                                             Else
-                                                For SampleSize = 1 To GridCount
+                                                For SampleSize = 1 To SimulationCount
                                                     If UnEx(SampleSize) = 0 Then
                                                         If PE1tySave(i, j - GS, SampleSize) > .BE.HiBndZ(j) Then
                                                             NumReps = NumReps + 1
@@ -493,8 +493,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next SampleSize
                                             End If
-                                            PCount1ty(j) = CDbl(NumReps) / CDbl(GridCount)
-                                            PCountS1ty(j) = CDbl(NumberFRSs) / CDbl(GridCount)
+                                            PCount1ty(j) = CDbl(NumReps) / CDbl(SimulationCount)
+                                            PCountS1ty(j) = CDbl(NumberFRSs) / CDbl(SimulationCount)
                                         End If
                                         _rowBuffer(5) = FormatStageValue(j, GS, PCount1ty(j), _propsActFormat)
                                         _rowBuffer(7) = FormatStageValue(j, GS, PCountS1ty(j), _propsActFormat)
@@ -505,7 +505,7 @@ Namespace ZENDEZO
                                             NumReps = 0
                                             NumberFRSs = 0
                                             If Index = 1 Then
-                                                For SampleSize = 1 To GridCount
+                                                For SampleSize = 1 To SimulationCount
                                                     If PE1tySave(i, j - GS, SampleSize) < .BE.LoBndZ(j) Then
                                                         NumReps = NumReps + 1
                                                     ElseIf PE1tySave(i, j - GS, SampleSize) > .BFE.HiBndZ(j) Then
@@ -513,7 +513,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next SampleSize
                                             Else
-                                                For SampleSize = 1 To GridCount
+                                                For SampleSize = 1 To SimulationCount
                                                     If UnEx(SampleSize) = 0 Then
                                                         If PE1tySave(i, j - GS, SampleSize) < .BE.LoBndZ(j) Then
                                                             NumReps = NumReps + 1
@@ -535,8 +535,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next SampleSize
                                             End If
-                                            PCount1ty(j) = CDbl(NumReps) / CDbl(GridCount)
-                                            PCountS1ty(j) = CDbl(NumberFRSs) / CDbl(GridCount)
+                                            PCount1ty(j) = CDbl(NumReps) / CDbl(SimulationCount)
+                                            PCountS1ty(j) = CDbl(NumberFRSs) / CDbl(SimulationCount)
                                         End If
                                         _rowBuffer(5) = FormatStageValue(j, GS, PCount1ty(j), _propsActFormat)
                                         _rowBuffer(7) = FormatStageValue(j, GS, PCountS1ty(j), _propsActFormat)
@@ -561,7 +561,7 @@ Namespace ZENDEZO
                                                 ' Without flags, the BE/BFE pair and the BH/BFH pair
                                                 ' are tested independently. Within each pair the
                                                 ' first boundary wins when both conditions hold.
-                                                For SampleSize = 1 To GridCount
+                                                For SampleSize = 1 To SimulationCount
                                                     If PE1tySave(i, j - GS, SampleSize) > .BE.HiBndZ(j) Then
                                                         NumReps = NumReps + 1
                                                     ElseIf PE1tySave(i, j - GS, SampleSize) < .BFE.LoBndZ(j) Then
@@ -579,7 +579,7 @@ Namespace ZENDEZO
                                                 ' share the single UnEx flag. A replicate stopped by
                                                 ' one check at a look is not tested by the later
                                                 ' checks at that look, or at any later look.
-                                                For SampleSize = 1 To GridCount
+                                                For SampleSize = 1 To SimulationCount
                                                     If UnEx(SampleSize) = 0 Then
                                                         If PE1tySave(i, j - GS, SampleSize) > .BE.HiBndZ(j) Then
                                                             NumReps = NumReps + 1
@@ -622,10 +622,10 @@ Namespace ZENDEZO
                                                     End If
                                                 Next SampleSize
                                             End If
-                                            PCount1ty(j) = CDbl(NumReps) / CDbl(GridCount)
-                                            PCountS1ty(j) = CDbl(NumberFRSs) / CDbl(GridCount)
-                                            PCounth1ty(j) = CDbl(NumberHCs) / CDbl(GridCount)
-                                            PCountE1ty(j) = CDbl(NumberFHRs) / CDbl(GridCount)
+                                            PCount1ty(j) = CDbl(NumReps) / CDbl(SimulationCount)
+                                            PCountS1ty(j) = CDbl(NumberFRSs) / CDbl(SimulationCount)
+                                            PCounth1ty(j) = CDbl(NumberHCs) / CDbl(SimulationCount)
+                                            PCountE1ty(j) = CDbl(NumberFHRs) / CDbl(SimulationCount)
                                         End If
                                         _rowBuffer(5) = FormatStageValue(j, GS, PCount1ty(j), _propsActFormat)
                                         _rowBuffer(7) = FormatStageValue(j, GS, PCountS1ty(j), _propsActFormat)
@@ -646,7 +646,7 @@ Namespace ZENDEZO
                                             NumberHCs = 0
                                             NumberFHRs = 0
                                             If Index = 1 Then
-                                                For SampleSize = 1 To GridCount
+                                                For SampleSize = 1 To SimulationCount
                                                     If PE1tySave(i, j - GS, SampleSize) < .BE.LoBndZ(j) Then
                                                         NumReps = NumReps + 1
                                                     ElseIf PE1tySave(i, j - GS, SampleSize) > .BFE.HiBndZ(j) Then
@@ -659,7 +659,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next SampleSize
                                             Else
-                                                For SampleSize = 1 To GridCount
+                                                For SampleSize = 1 To SimulationCount
                                                     If UnEx(SampleSize) = 0 Then
                                                         If PE1tySave(i, j - GS, SampleSize) < .BE.LoBndZ(j) Then
                                                             NumReps = NumReps + 1
@@ -698,10 +698,10 @@ Namespace ZENDEZO
                                                     End If
                                                 Next SampleSize
                                             End If
-                                            PCount1ty(j) = CDbl(NumReps) / CDbl(GridCount)
-                                            PCountS1ty(j) = CDbl(NumberFRSs) / CDbl(GridCount)
-                                            PCounth1ty(j) = CDbl(NumberHCs) / CDbl(GridCount)
-                                            PCountE1ty(j) = CDbl(NumberFHRs) / CDbl(GridCount)
+                                            PCount1ty(j) = CDbl(NumReps) / CDbl(SimulationCount)
+                                            PCountS1ty(j) = CDbl(NumberFRSs) / CDbl(SimulationCount)
+                                            PCounth1ty(j) = CDbl(NumberHCs) / CDbl(SimulationCount)
+                                            PCountE1ty(j) = CDbl(NumberFHRs) / CDbl(SimulationCount)
                                         End If
                                         _rowBuffer(5) = FormatStageValue(j, GS, PCount1ty(j), _propsActFormat)
                                         _rowBuffer(7) = FormatStageValue(j, GS, PCountS1ty(j), _propsActFormat)
@@ -722,7 +722,7 @@ Namespace ZENDEZO
                                             NumReps = 0
                                             NumberFRSs = 0
                                             If Index = 1 Then
-                                                For SampleSize = 1 To GridCount
+                                                For SampleSize = 1 To SimulationCount
                                                     If PE1tySave(i, j - GS, SampleSize) > .BE.HiBndZ(j) Then
                                                         NumReps = NumReps + 1
                                                     ElseIf PE1tySave(i, j - GS, SampleSize) < .BFE.LoBndZ(j) Then
@@ -730,7 +730,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next SampleSize
                                             Else
-                                                For SampleSize = 1 To GridCount
+                                                For SampleSize = 1 To SimulationCount
                                                     If UnEx(SampleSize) = 0 Then
                                                         If PE1tySave(i, j - GS, SampleSize) > .BE.HiBndZ(j) Then
                                                             NumReps = NumReps + 1
@@ -752,8 +752,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next SampleSize
                                             End If
-                                            PCount1ty(j) = CDbl(NumReps) / CDbl(GridCount)
-                                            PCountS1ty(j) = CDbl(NumberFRSs) / CDbl(GridCount)
+                                            PCount1ty(j) = CDbl(NumReps) / CDbl(SimulationCount)
+                                            PCountS1ty(j) = CDbl(NumberFRSs) / CDbl(SimulationCount)
                                         End If
                                         _rowBuffer(5) = FormatStageValue(j, GS, PCount1ty(j), _propsActFormat)
                                         _rowBuffer(7) = FormatStageValue(j, GS, PCountS1ty(j), _propsActFormat)
@@ -764,7 +764,7 @@ Namespace ZENDEZO
                                             NumReps = 0
                                             NumberFRSs = 0
                                             If Index = 1 Then
-                                                For SampleSize = 1 To GridCount
+                                                For SampleSize = 1 To SimulationCount
                                                     If PE1tySave(i, j - GS, SampleSize) < .BE.LoBndZ(j) Then
                                                         NumReps = NumReps + 1
                                                     ElseIf PE1tySave(i, j - GS, SampleSize) > .BFE.HiBndZ(j) Then
@@ -772,7 +772,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next SampleSize
                                             Else
-                                                For SampleSize = 1 To GridCount
+                                                For SampleSize = 1 To SimulationCount
                                                     If UnEx(SampleSize) = 0 Then
                                                         If PE1tySave(i, j - GS, SampleSize) < .BE.LoBndZ(j) Then
                                                             NumReps = NumReps + 1
@@ -794,8 +794,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next SampleSize
                                             End If
-                                            PCount1ty(j) = CDbl(NumReps) / CDbl(GridCount)
-                                            PCountS1ty(j) = CDbl(NumberFRSs) / CDbl(GridCount)
+                                            PCount1ty(j) = CDbl(NumReps) / CDbl(SimulationCount)
+                                            PCountS1ty(j) = CDbl(NumberFRSs) / CDbl(SimulationCount)
                                         End If
                                         _rowBuffer(5) = FormatStageValue(j, GS, PCount1ty(j), _propsActFormat)
                                         _rowBuffer(7) = FormatStageValue(j, GS, PCountS1ty(j), _propsActFormat)
@@ -818,7 +818,7 @@ Namespace ZENDEZO
                                             NumberHCs = 0
                                             NumberFHRs = 0
                                             If Index = 1 Then
-                                                For SampleSize = 1 To GridCount
+                                                For SampleSize = 1 To SimulationCount
                                                     If PE1tySave(i, j - GS, SampleSize) > .BE.HiBndZ(j) Then
                                                         NumReps = NumReps + 1
                                                     ElseIf PE1tySave(i, j - GS, SampleSize) < .BFE.LoBndZ(j) Then
@@ -831,7 +831,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next SampleSize
                                             Else
-                                                For SampleSize = 1 To GridCount
+                                                For SampleSize = 1 To SimulationCount
                                                     If UnEx(SampleSize) = 0 Then
                                                         If PE1tySave(i, j - GS, SampleSize) > .BE.HiBndZ(j) Then
                                                             NumReps = NumReps + 1
@@ -870,10 +870,10 @@ Namespace ZENDEZO
                                                     End If
                                                 Next SampleSize
                                             End If
-                                            PCount1ty(j) = CDbl(NumReps) / CDbl(GridCount)
-                                            PCountS1ty(j) = CDbl(NumberFRSs) / CDbl(GridCount)
-                                            PCounth1ty(j) = CDbl(NumberHCs) / CDbl(GridCount)
-                                            PCountE1ty(j) = CDbl(NumberFHRs) / CDbl(GridCount)
+                                            PCount1ty(j) = CDbl(NumReps) / CDbl(SimulationCount)
+                                            PCountS1ty(j) = CDbl(NumberFRSs) / CDbl(SimulationCount)
+                                            PCounth1ty(j) = CDbl(NumberHCs) / CDbl(SimulationCount)
+                                            PCountE1ty(j) = CDbl(NumberFHRs) / CDbl(SimulationCount)
                                         End If
                                         _rowBuffer(5) = FormatStageValue(j, GS, PCount1ty(j), _propsActFormat)
                                         _rowBuffer(7) = FormatStageValue(j, GS, PCountS1ty(j), _propsActFormat)
@@ -892,7 +892,7 @@ Namespace ZENDEZO
                                             NumberHCs = 0
                                             NumberFHRs = 0
                                             If Index = 1 Then
-                                                For SampleSize = 1 To GridCount
+                                                For SampleSize = 1 To SimulationCount
                                                     If PE1tySave(i, j - GS, SampleSize) < .BE.LoBndZ(j) Then
                                                         NumReps = NumReps + 1
                                                     ElseIf PE1tySave(i, j - GS, SampleSize) > .BFE.HiBndZ(j) Then
@@ -905,7 +905,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next SampleSize
                                             Else
-                                                For SampleSize = 1 To GridCount
+                                                For SampleSize = 1 To SimulationCount
                                                     If UnEx(SampleSize) = 0 Then
                                                         If PE1tySave(i, j - GS, SampleSize) < .BE.LoBndZ(j) Then
                                                             NumReps = NumReps + 1
@@ -944,10 +944,10 @@ Namespace ZENDEZO
                                                     End If
                                                 Next SampleSize
                                             End If
-                                            PCount1ty(j) = CDbl(NumReps) / CDbl(GridCount)
-                                            PCountS1ty(j) = CDbl(NumberFRSs) / CDbl(GridCount)
-                                            PCounth1ty(j) = CDbl(NumberHCs) / CDbl(GridCount)
-                                            PCountE1ty(j) = CDbl(NumberFHRs) / CDbl(GridCount)
+                                            PCount1ty(j) = CDbl(NumReps) / CDbl(SimulationCount)
+                                            PCountS1ty(j) = CDbl(NumberFRSs) / CDbl(SimulationCount)
+                                            PCounth1ty(j) = CDbl(NumberHCs) / CDbl(SimulationCount)
+                                            PCountE1ty(j) = CDbl(NumberFHRs) / CDbl(SimulationCount)
                                         End If
                                         _rowBuffer(5) = FormatStageValue(j, GS, PCount1ty(j), _propsActFormat)
                                         _rowBuffer(7) = FormatStageValue(j, GS, PCountS1ty(j), _propsActFormat)

@@ -164,7 +164,7 @@ Partial Public NotInheritable Class GSOnePoissonNI
    Private PanelCount As Integer
    Private TickCount As Integer
    Private PointCount As Integer
-   Private GridCount As Integer
+   Private SimulationCount As Integer
    Private LineWidth As Integer
    Private SectionCount As Integer
    Private HeightCount As Integer

@@ -96,9 +96,9 @@ Partial Public NotInheritable Class GSOnePoissonSM
             _showEighthMarker = CInt(_panelObjects(178).V(0))
             _showNinthMarker = CInt(_panelObjects(312).V(0))
         End If
-        _pageWidth = CInt(_panelObjects(320).V(0))
+        _simulationCount = CInt(_panelObjects(320).V(0))
         ' Widths below 2 fall back to 1000.
-        If _pageWidth < 2 Then _pageWidth = 1000
+        If _simulationCount < 2 Then _simulationCount = 1000
         _seedValue = CInt(_panelObjects(321).V(0))
         _showTopGroupA = CInt(_panelObjects(302).V(0))
         _showTopGroupB = CInt(_panelObjects(303).V(0))

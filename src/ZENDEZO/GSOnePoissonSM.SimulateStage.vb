@@ -53,10 +53,10 @@ Partial Public NotInheritable Class GSOnePoissonSM
                 observed(item) = _lookTypes(curLook).X1(item)
             Next item
             ' Indexed as (scenario, looks ahead, path), all counted from 1; slot 0 on each axis
-            ' stays 0. The size is (NumDels+1)(LookCount-curLook+1)(_pageWidth+1). For example, 2
+            ' stays 0. The size is (NumDels+1)(LookCount-curLook+1)(_simulationCount+1). For example, 2
             ' scenarios, 4 remaining looks and 10000 paths take 3*5*10001 = 150015 doubles, about
             ' 1.2 MB.
-            ReDim simZ(_lookTypes(0).NumDels, LookCount - curLook, _pageWidth)
+            ReDim simZ(_lookTypes(0).NumDels, LookCount - curLook, _simulationCount)
             For delIdx = 1 To _lookTypes(0).NumDels
                 ' Scenario 1 runs only when DelDesignFlag is set, and scenario 2 only when
                 ' DelDataFlag is set; any scenario above 2 always runs. The reporting loops repeat
@@ -68,12 +68,12 @@ Partial Public NotInheritable Class GSOnePoissonSM
                 If delIdx = 2 And _lookTypes(0).DelDataFlag = 0 Then
                     Continue For
                 End If
-                For sim = 1 To _pageWidth
+                For sim = 1 To _simulationCount
                     ' A progress note is written every 1000 paths; the count restarts for each
                     ' scenario.
                     If sim Mod 1000 = 0 Then
                         With _panelForm
-                            StyleMapper.AppendLine(.RichTextBox_Notes, StringTable.ReadString(1124510) & sim.ToString & StringTable.ReadString(49839) & _pageWidth.ToString & StringTable.ReadString(37224))
+                            StyleMapper.AppendLine(.RichTextBox_Notes, StringTable.ReadString(1124510) & sim.ToString & StringTable.ReadString(49839) & _simulationCount.ToString & StringTable.ReadString(37224))
                         End With
                     End If
                     ' A fresh array is made for each path, so no values from the previous path
@@ -129,8 +129,8 @@ Partial Public NotInheritable Class GSOnePoissonSM
                 ' leaves every flag at 0. The _seedValue = 1 branches count each look on its own
                 ' and never read these arrays.
                 If _seedValue = 0 Then
-                    ReDim stopped(_pageWidth)
-                    ReDim stoppedHarm(_pageWidth)
+                    ReDim stopped(_simulationCount)
+                    ReDim stoppedHarm(_simulationCount)
                 End If
                 ' These are reset for each scenario. Entries for looks up to curLook are never
                 ' simulated and stay 0.
@@ -145,7 +145,7 @@ Partial Public NotInheritable Class GSOnePoissonSM
                         headerDone = 1
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_lookTypes(curLook).Del(delIdx).Delta, StringTable.ReadString(181898)), 0, _heReport)
 
-                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_pageWidth, 0), 0, _heReport, 3)
+                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_simulationCount, 0), 0, _heReport, 3)
                         AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, _heReport, 3)
                         PlotFrameLayout.AddBindingRules(_lookTypes(0), _heReport)
                         PlotFrameLayout.WriteDesignNotes(_seedValue, _lookTypes(0), _heReport)
@@ -266,13 +266,13 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                         ' then first-crossing chances, and their sum over looks
                                         ' cannot exceed 1.
                                         If _seedValue = 1 Then
-                                            For sim = 1 To _pageWidth
+                                            For sim = 1 To _simulationCount
                                                 If simZ(delIdx, look - curLook, sim) > .BE.HiBndZ(look) Then
                                                     countEff = countEff + 1
                                                 End If
                                             Next sim
                                         Else
-                                            For sim = 1 To _pageWidth
+                                            For sim = 1 To _simulationCount
                                                 If stopped(sim) = 0 Then
                                                     If simZ(delIdx, look - curLook, sim) > .BE.HiBndZ(look) Then
                                                         countEff = countEff + 1
@@ -283,22 +283,22 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                         End If
                                         ' This is a share of all paths, not of the paths still
                                         ' active. For example, 250 crossings among 10000 paths
-                                        ' give 0.025. With _pageWidth = 0 the loops do nothing,
+                                        ' give 0.025. With _simulationCount = 0 the loops do nothing,
                                         ' and 0/0 gives NaN.
-                                        probEff(look) = countEff / _pageWidth
+                                        probEff(look) = countEff / _simulationCount
                                     End If
                                 Else
                                     _rowBuffer(4) = ListSamples.FormatNumberValue(TenToMissing(.BE.LoBndZ(look)), _warningMessage)
                                     If look > curLook Then
                                         countEff = 0
                                         If _seedValue = 1 Then
-                                            For sim = 1 To _pageWidth
+                                            For sim = 1 To _simulationCount
                                                 If simZ(delIdx, look - curLook, sim) < .BE.LoBndZ(look) Then
                                                     countEff = countEff + 1
                                                 End If
                                             Next sim
                                         Else
-                                            For sim = 1 To _pageWidth
+                                            For sim = 1 To _simulationCount
                                                 If stopped(sim) = 0 Then
                                                     If simZ(delIdx, look - curLook, sim) < .BE.LoBndZ(look) Then
                                                         countEff = countEff + 1
@@ -307,7 +307,7 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                                 End If
                                             Next sim
                                         End If
-                                        probEff(look) = countEff / _pageWidth
+                                        probEff(look) = countEff / _simulationCount
                                     End If
                                 End If
                                 _rowBuffer(5) = FormatProbability(look, curLook, probEff(look), _propsActText)
@@ -329,7 +329,7 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                         ' ElseIf counts a path for at most one of them at a given
                                         ' look.
                                         If _seedValue = 1 Then
-                                            For sim = 1 To _pageWidth
+                                            For sim = 1 To _simulationCount
                                                 If simZ(delIdx, look - curLook, sim) > .BE.HiBndZ(look) Then
                                                     countEff = countEff + 1
                                                 ElseIf simZ(delIdx, look - curLook, sim) < .BH.LoBndZ(look) Then
@@ -341,7 +341,7 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                             ' design. A path that already crossed efficacy can
                                             ' still be counted for harm at a later look, and the
                                             ' reverse.
-                                            For sim = 1 To _pageWidth
+                                            For sim = 1 To _simulationCount
                                                 If stopped(sim) = 0 Then
                                                     If simZ(delIdx, look - curLook, sim) > .BE.HiBndZ(look) Then
                                                         countEff = countEff + 1
@@ -356,8 +356,8 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                                 End If
                                             Next sim
                                         End If
-                                        probEff(look) = countEff / _pageWidth
-                                        probHarm(look) = countHarm / _pageWidth
+                                        probEff(look) = countEff / _simulationCount
+                                        probHarm(look) = countHarm / _simulationCount
                                     End If
                                     _rowBuffer(5) = FormatProbability(look, curLook, probEff(look), _propsActText)
                                     _rowBuffer(7) = FormatProbability(look, curLook, probHarm(look), _propsActText)
@@ -370,7 +370,7 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                         countEff = 0
                                         countHarm = 0
                                         If _seedValue = 1 Then
-                                            For sim = 1 To _pageWidth
+                                            For sim = 1 To _simulationCount
                                                 If simZ(delIdx, look - curLook, sim) < .BE.LoBndZ(look) Then
                                                     countEff = countEff + 1
                                                 ElseIf simZ(delIdx, look - curLook, sim) > .BH.HiBndZ(look) Then
@@ -378,7 +378,7 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                                 End If
                                             Next sim
                                         Else
-                                            For sim = 1 To _pageWidth
+                                            For sim = 1 To _simulationCount
                                                 If stopped(sim) = 0 Then
                                                     If simZ(delIdx, look - curLook, sim) < .BE.LoBndZ(look) Then
                                                         countEff = countEff + 1
@@ -393,8 +393,8 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                                 End If
                                             Next sim
                                         End If
-                                        probEff(look) = countEff / _pageWidth
-                                        probHarm(look) = countHarm / _pageWidth
+                                        probEff(look) = countEff / _simulationCount
+                                        probHarm(look) = countHarm / _simulationCount
                                     End If
                                     _rowBuffer(5) = FormatProbability(look, curLook, probEff(look), _propsActText)
                                     _rowBuffer(7) = FormatProbability(look, curLook, probHarm(look), _propsActText)
@@ -413,7 +413,7 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                         ' The ElseIf counts a path for at most one of efficacy and
                                         ' BFE at a given look.
                                         If _seedValue = 1 Then
-                                            For sim = 1 To _pageWidth
+                                            For sim = 1 To _simulationCount
                                                 If simZ(delIdx, look - curLook, sim) > .BE.HiBndZ(look) Then
                                                     countEff = countEff + 1
                                                 ElseIf simZ(delIdx, look - curLook, sim) < .BFE.LoBndZ(look) Then
@@ -421,7 +421,7 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                                 End If
                                             Next sim
                                         Else
-                                            For sim = 1 To _pageWidth
+                                            For sim = 1 To _simulationCount
                                                 If stopped(sim) = 0 Then
                                                     If simZ(delIdx, look - curLook, sim) > .BE.HiBndZ(look) Then
                                                         countEff = countEff + 1
@@ -446,8 +446,8 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                                 End If
                                             Next sim
                                         End If
-                                        probEff(look) = countEff / _pageWidth
-                                        probFutE(look) = countFutE / _pageWidth
+                                        probEff(look) = countEff / _simulationCount
+                                        probFutE(look) = countFutE / _simulationCount
                                     End If
                                     _rowBuffer(5) = FormatProbability(look, curLook, probEff(look), _propsActText)
                                     _rowBuffer(7) = FormatProbability(look, curLook, probFutE(look), _propsActText)
@@ -458,7 +458,7 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                         countEff = 0
                                         countFutE = 0
                                         If _seedValue = 1 Then
-                                            For sim = 1 To _pageWidth
+                                            For sim = 1 To _simulationCount
                                                 If simZ(delIdx, look - curLook, sim) < .BE.LoBndZ(look) Then
                                                     countEff = countEff + 1
                                                 ElseIf simZ(delIdx, look - curLook, sim) > .BFE.HiBndZ(look) Then
@@ -466,7 +466,7 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                                 End If
                                             Next sim
                                         Else
-                                            For sim = 1 To _pageWidth
+                                            For sim = 1 To _simulationCount
                                                 If stopped(sim) = 0 Then
                                                     If simZ(delIdx, look - curLook, sim) < .BE.LoBndZ(look) Then
                                                         countEff = countEff + 1
@@ -487,8 +487,8 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                                 End If
                                             Next sim
                                         End If
-                                        probEff(look) = countEff / _pageWidth
-                                        probFutE(look) = countFutE / _pageWidth
+                                        probEff(look) = countEff / _simulationCount
+                                        probFutE(look) = countFutE / _simulationCount
                                     End If
                                     _rowBuffer(5) = FormatProbability(look, curLook, probEff(look), _propsActText)
                                     _rowBuffer(7) = FormatProbability(look, curLook, probFutE(look), _propsActText)
@@ -516,7 +516,7 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                         ' counts for at most one of BE and BFE, and for at most
                                         ' one of BH and BFH.
                                         If _seedValue = 1 Then
-                                            For sim = 1 To _pageWidth
+                                            For sim = 1 To _simulationCount
                                                 If simZ(delIdx, look - curLook, sim) > .BE.HiBndZ(look) Then
                                                     countEff = countEff + 1
                                                 ElseIf simZ(delIdx, look - curLook, sim) < .BFE.LoBndZ(look) Then
@@ -529,7 +529,7 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                                 End If
                                             Next sim
                                         Else
-                                            For sim = 1 To _pageWidth
+                                            For sim = 1 To _simulationCount
                                                 ' The order of these tests matters. Efficacy, then
                                                 ' harm, then futility are all tested against the one
                                                 ' shared stopped array, so a path stops at most once
@@ -586,10 +586,10 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                                 End If
                                             Next sim
                                         End If
-                                        probEff(look) = countEff / _pageWidth
-                                        probFutE(look) = countFutE / _pageWidth
-                                        probHarm(look) = countHarm / _pageWidth
-                                        probFutH(look) = countFutH / _pageWidth
+                                        probEff(look) = countEff / _simulationCount
+                                        probFutE(look) = countFutE / _simulationCount
+                                        probHarm(look) = countHarm / _simulationCount
+                                        probFutH(look) = countFutH / _simulationCount
                                     End If
                                     _rowBuffer(5) = FormatProbability(look, curLook, probEff(look), _propsActText)
                                     _rowBuffer(7) = FormatProbability(look, curLook, probFutE(look), _propsActText)
@@ -608,7 +608,7 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                         countHarm = 0
                                         countFutH = 0
                                         If _seedValue = 1 Then
-                                            For sim = 1 To _pageWidth
+                                            For sim = 1 To _simulationCount
                                                 If simZ(delIdx, look - curLook, sim) < .BE.LoBndZ(look) Then
                                                     countEff = countEff + 1
                                                 ElseIf simZ(delIdx, look - curLook, sim) > .BFE.HiBndZ(look) Then
@@ -621,7 +621,7 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                                 End If
                                             Next sim
                                         Else
-                                            For sim = 1 To _pageWidth
+                                            For sim = 1 To _simulationCount
                                                 If stopped(sim) = 0 Then
                                                     If simZ(delIdx, look - curLook, sim) < .BE.LoBndZ(look) Then
                                                         countEff = countEff + 1
@@ -671,10 +671,10 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                                 End If
                                             Next sim
                                         End If
-                                        probEff(look) = countEff / _pageWidth
-                                        probFutE(look) = countFutE / _pageWidth
-                                        probHarm(look) = countHarm / _pageWidth
-                                        probFutH(look) = countFutH / _pageWidth
+                                        probEff(look) = countEff / _simulationCount
+                                        probFutE(look) = countFutE / _simulationCount
+                                        probHarm(look) = countHarm / _simulationCount
+                                        probFutH(look) = countFutH / _simulationCount
                                     End If
                                     _rowBuffer(5) = FormatProbability(look, curLook, probEff(look), _propsActText)
                                     _rowBuffer(7) = FormatProbability(look, curLook, probFutE(look), _propsActText)
@@ -694,7 +694,7 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                         countEff = 0
                                         countFutE = 0
                                         If _seedValue = 1 Then
-                                            For sim = 1 To _pageWidth
+                                            For sim = 1 To _simulationCount
                                                 If simZ(delIdx, look - curLook, sim) > .BE.HiBndZ(look) Then
                                                     countEff = countEff + 1
                                                 ElseIf simZ(delIdx, look - curLook, sim) < .BFE.LoBndZ(look) Then
@@ -702,7 +702,7 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                                 End If
                                             Next sim
                                         Else
-                                            For sim = 1 To _pageWidth
+                                            For sim = 1 To _simulationCount
                                                 If stopped(sim) = 0 Then
                                                     If simZ(delIdx, look - curLook, sim) > .BE.HiBndZ(look) Then
                                                         countEff = countEff + 1
@@ -721,8 +721,8 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                                 End If
                                             Next sim
                                         End If
-                                        probEff(look) = countEff / _pageWidth
-                                        probFutE(look) = countFutE / _pageWidth
+                                        probEff(look) = countEff / _simulationCount
+                                        probFutE(look) = countFutE / _simulationCount
                                     End If
                                     _rowBuffer(5) = FormatProbability(look, curLook, probEff(look), _propsActText)
                                     _rowBuffer(7) = FormatProbability(look, curLook, probFutE(look), _propsActText)
@@ -733,7 +733,7 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                         countEff = 0
                                         countFutE = 0
                                         If _seedValue = 1 Then
-                                            For sim = 1 To _pageWidth
+                                            For sim = 1 To _simulationCount
                                                 If simZ(delIdx, look - curLook, sim) < .BE.LoBndZ(look) Then
                                                     countEff = countEff + 1
                                                 ElseIf simZ(delIdx, look - curLook, sim) > .BFE.HiBndZ(look) Then
@@ -741,7 +741,7 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                                 End If
                                             Next sim
                                         Else
-                                            For sim = 1 To _pageWidth
+                                            For sim = 1 To _simulationCount
                                                 If stopped(sim) = 0 Then
                                                     If simZ(delIdx, look - curLook, sim) < .BE.LoBndZ(look) Then
                                                         countEff = countEff + 1
@@ -760,8 +760,8 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                                 End If
                                             Next sim
                                         End If
-                                        probEff(look) = countEff / _pageWidth
-                                        probFutE(look) = countFutE / _pageWidth
+                                        probEff(look) = countEff / _simulationCount
+                                        probFutE(look) = countFutE / _simulationCount
                                     End If
                                     _rowBuffer(5) = FormatProbability(look, curLook, probEff(look), _propsActText)
                                     _rowBuffer(7) = FormatProbability(look, curLook, probFutE(look), _propsActText)
@@ -785,7 +785,7 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                         countHarm = 0
                                         countFutH = 0
                                         If _seedValue = 1 Then
-                                            For sim = 1 To _pageWidth
+                                            For sim = 1 To _simulationCount
                                                 If simZ(delIdx, look - curLook, sim) > .BE.HiBndZ(look) Then
                                                     countEff = countEff + 1
                                                 ElseIf simZ(delIdx, look - curLook, sim) < .BFE.LoBndZ(look) Then
@@ -798,7 +798,7 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                                 End If
                                             Next sim
                                         Else
-                                            For sim = 1 To _pageWidth
+                                            For sim = 1 To _simulationCount
                                                 If stopped(sim) = 0 Then
                                                     If simZ(delIdx, look - curLook, sim) > .BE.HiBndZ(look) Then
                                                         countEff = countEff + 1
@@ -845,10 +845,10 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                                 End If
                                             Next sim
                                         End If
-                                        probEff(look) = countEff / _pageWidth
-                                        probFutE(look) = countFutE / _pageWidth
-                                        probHarm(look) = countHarm / _pageWidth
-                                        probFutH(look) = countFutH / _pageWidth
+                                        probEff(look) = countEff / _simulationCount
+                                        probFutE(look) = countFutE / _simulationCount
+                                        probHarm(look) = countHarm / _simulationCount
+                                        probFutH(look) = countFutH / _simulationCount
                                     End If
                                     _rowBuffer(5) = FormatProbability(look, curLook, probEff(look), _propsActText)
                                     _rowBuffer(7) = FormatProbability(look, curLook, probFutE(look), _propsActText)
@@ -865,7 +865,7 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                         countHarm = 0
                                         countFutH = 0
                                         If _seedValue = 1 Then
-                                            For sim = 1 To _pageWidth
+                                            For sim = 1 To _simulationCount
                                                 If simZ(delIdx, look - curLook, sim) < .BE.LoBndZ(look) Then
                                                     countEff = countEff + 1
                                                 ElseIf simZ(delIdx, look - curLook, sim) > .BFE.HiBndZ(look) Then
@@ -878,7 +878,7 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                                 End If
                                             Next sim
                                         Else
-                                            For sim = 1 To _pageWidth
+                                            For sim = 1 To _simulationCount
                                                 If stopped(sim) = 0 Then
                                                     If simZ(delIdx, look - curLook, sim) < .BE.LoBndZ(look) Then
                                                         countEff = countEff + 1
@@ -925,10 +925,10 @@ Partial Public NotInheritable Class GSOnePoissonSM
                                                 End If
                                             Next sim
                                         End If
-                                        probEff(look) = countEff / _pageWidth
-                                        probFutE(look) = countFutE / _pageWidth
-                                        probHarm(look) = countHarm / _pageWidth
-                                        probFutH(look) = countFutH / _pageWidth
+                                        probEff(look) = countEff / _simulationCount
+                                        probFutE(look) = countFutE / _simulationCount
+                                        probHarm(look) = countHarm / _simulationCount
+                                        probFutH(look) = countFutH / _simulationCount
                                     End If
                                     _rowBuffer(5) = FormatProbability(look, curLook, probEff(look), _propsActText)
                                     _rowBuffer(7) = FormatProbability(look, curLook, probFutE(look), _propsActText)

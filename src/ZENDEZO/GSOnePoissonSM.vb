@@ -114,7 +114,7 @@ Namespace ZENDEZO
         Dim _replicationCount As Integer
         Dim _lagDays As Integer
         Dim _batchSize As Integer
-        Dim _pageWidth As Integer
+        Dim _simulationCount As Integer
         Dim _pageHeight As Integer
         Dim _panelObjects() As Reporting.Reporting2.PanelObjType
         Dim _totalEvents As Integer

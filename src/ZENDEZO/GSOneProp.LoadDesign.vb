@@ -88,10 +88,10 @@ Partial Public NotInheritable Class GSOneProp
 			_includeTables = _panelObjects(178).V(0)
 			_includeMaps = _panelObjects(312).V(0)
 		End If
-		MarginTop = _panelObjects(320).V(0)
+		SimulationCount = _panelObjects(320).V(0)
 		' Values below 2 are replaced by 1000.
-		If MarginTop < 2 Then
-			MarginTop = 1000
+		If SimulationCount < 2 Then
+			SimulationCount = 1000
 		End If
 		ColumnIndex = _panelObjects(321).V(0)
 		_frontHeaderFlag = _panelObjects(302).V(0)

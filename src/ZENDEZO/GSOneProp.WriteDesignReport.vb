@@ -34,18 +34,18 @@ Namespace ZENDEZO
                 Next
                 ' The dimensions are delta, remaining look and replicate, each used from index 1.
                 ' Entries for a skipped delta keep the value 0.
-                ReDim simZ(_looks(0).NumDels, Count - lookNo, MarginTop)
+                ReDim simZ(_looks(0).NumDels, Count - lookNo, SimulationCount)
                 For iDel = 1 To _looks(0).NumDels
                     ' iDel 1 is skipped when DelDesignFlag is 0, and iDel 2 when DelDataFlag is 0.
                     ' The same test appears in all three delta loops. If they differed, the
                     ' counting would read simZ entries that were never filled, and those stay 0.
                     If iDel = 1 And _looks(0).DelDesignFlag = 0 Then Continue For
                     If iDel = 2 And _looks(0).DelDataFlag = 0 Then Continue For
-                    For iSim = 1 To MarginTop
+                    For iSim = 1 To SimulationCount
                         ' A progress note is written every 1000 replicates and repeated for each
-                        ' delta. With MarginTop 2500 the notes come at 1000 and 2000.
+                        ' delta. With SimulationCount 2500 the notes come at 1000 and 2000.
                         If iSim Mod 1000 = 0 Then
-                            StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, StringTable.ReadString(1124510) & iSim.ToString() & StringTable.ReadString(49839) & MarginTop.ToString() & StringTable.ReadString(37224))
+                            StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, StringTable.ReadString(1124510) & iSim.ToString() & StringTable.ReadString(49839) & SimulationCount.ToString() & StringTable.ReadString(37224))
                         End If
                         ' Each replicate builds a new path. The first nObs values are the observed
                         ' outcomes, and the rest, up to the final sample size nTotal, are drawn.
@@ -97,8 +97,8 @@ Namespace ZENDEZO
                     ' as all zero for each delta, so replicates stopped under one delta start
                     ' active under the next.
                     If ColumnIndex = 0 Then
-                        ReDim stoppedE(MarginTop)
-                        ReDim stoppedH(MarginTop)
+                        ReDim stoppedE(SimulationCount)
+                        ReDim stoppedH(SimulationCount)
                     End If
                     ' The proportion arrays are zeroed for each delta. Entries for looks up to
                     ' lookNo are never set and stay 0, and FormatCell receives both look numbers
@@ -114,7 +114,7 @@ Namespace ZENDEZO
                         If lineNo = 0 Or headerDone = 0 Then
                             headerDone = 1
                             AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(lookNo).Del(iDel).Delta, StringTable.ReadString(181898)), 0, Buffer)
-                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(MarginTop, 0), 0, Buffer, 3)
+                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(SimulationCount, 0), 0, Buffer, 3)
                             AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, Buffer, 3)
                             PlotFrameLayout.AddBindingRules(_looks(0), Buffer)
                             PlotFrameLayout.WriteDesignNotes(ColumnIndex, _looks(0), Buffer)
@@ -223,7 +223,7 @@ Namespace ZENDEZO
                                             ' the proportions over the looks sum to the share that
                                             ' stopped.
                                             If ColumnIndex = 1 Then
-                                                For iSim = 1 To MarginTop
+                                                For iSim = 1 To SimulationCount
                                                     ' Crossing is strict: a z exactly on the bound is
                                                     ' not counted.
                                                     If simZ(iDel, iLook - lookNo, iSim) > .BE.HiBndZ(iLook) Then
@@ -231,7 +231,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             Else
-                                                For iSim = 1 To MarginTop
+                                                For iSim = 1 To SimulationCount
                                                     If stoppedE(iSim) = 0 Then
                                                         If simZ(iDel, iLook - lookNo, iSim) > .BE.HiBndZ(iLook) Then
                                                             nE += 1
@@ -242,9 +242,9 @@ Namespace ZENDEZO
                                             End If
                                             ' In VB, "/" on two Integers gives a Double, so 125
                                             ' crossings out of 2500 replicates give 0.05. The
-                                            ' integer operator "\" would give 0. If MarginTop is
+                                            ' integer operator "\" would give 0. If SimulationCount is
                                             ' 0, the result is NaN.
-                                            propE(iLook) = nE / MarginTop
+                                            propE(iLook) = nE / SimulationCount
                                         End If
                                     Else
                                         ' For the other direction of the alternative, efficacy
@@ -254,13 +254,13 @@ Namespace ZENDEZO
                                         If iLook > lookNo Then
                                             nE = 0
                                             If ColumnIndex = 1 Then
-                                                For iSim = 1 To MarginTop
+                                                For iSim = 1 To SimulationCount
                                                     If simZ(iDel, iLook - lookNo, iSim) < .BE.LoBndZ(iLook) Then
                                                         nE += 1
                                                     End If
                                                 Next
                                             Else
-                                                For iSim = 1 To MarginTop
+                                                For iSim = 1 To SimulationCount
                                                     If stoppedE(iSim) = 0 Then
                                                         If simZ(iDel, iLook - lookNo, iSim) < .BE.LoBndZ(iLook) Then
                                                             nE += 1
@@ -269,7 +269,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            propE(iLook) = nE / MarginTop
+                                            propE(iLook) = nE / SimulationCount
                                         End If
                                     End If
                                 End With
@@ -286,7 +286,7 @@ Namespace ZENDEZO
                                             nE = 0
                                             nH = 0
                                             If ColumnIndex = 1 Then
-                                                For iSim = 1 To MarginTop
+                                                For iSim = 1 To SimulationCount
                                                     ' In per-look counting a replicate above the
                                                     ' efficacy bound is not tested against BH at the
                                                     ' same look. At most one of nE and nH grows per
@@ -302,7 +302,7 @@ Namespace ZENDEZO
                                                 ' replicate already stopped for efficacy at an
                                                 ' earlier look can still be counted for BH at a
                                                 ' later one, and the reverse.
-                                                For iSim = 1 To MarginTop
+                                                For iSim = 1 To SimulationCount
                                                     If stoppedE(iSim) = 0 Then
                                                         If simZ(iDel, iLook - lookNo, iSim) > .BE.HiBndZ(iLook) Then
                                                             nE += 1
@@ -317,8 +317,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            propE(iLook) = nE / MarginTop
-                                            propH(iLook) = nH / MarginTop
+                                            propE(iLook) = nE / SimulationCount
+                                            propH(iLook) = nH / SimulationCount
                                         End If
                                         Cells(5) = FormatCell(iLook, lookNo, propE(iLook), PropsFormat)
                                         Cells(7) = FormatCell(iLook, lookNo, propH(iLook), PropsFormat)
@@ -332,7 +332,7 @@ Namespace ZENDEZO
                                             nE = 0
                                             nH = 0
                                             If ColumnIndex = 1 Then
-                                                For iSim = 1 To MarginTop
+                                                For iSim = 1 To SimulationCount
                                                     If simZ(iDel, iLook - lookNo, iSim) < .BE.LoBndZ(iLook) Then
                                                         nE += 1
                                                     ElseIf simZ(iDel, iLook - lookNo, iSim) > .BH.HiBndZ(iLook) Then
@@ -340,7 +340,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             Else
-                                                For iSim = 1 To MarginTop
+                                                For iSim = 1 To SimulationCount
                                                     If stoppedE(iSim) = 0 Then
                                                         If simZ(iDel, iLook - lookNo, iSim) < .BE.LoBndZ(iLook) Then
                                                             nE += 1
@@ -355,8 +355,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            propE(iLook) = nE / MarginTop
-                                            propH(iLook) = nH / MarginTop
+                                            propE(iLook) = nE / SimulationCount
+                                            propH(iLook) = nH / SimulationCount
                                         End If
                                         Cells(5) = FormatCell(iLook, lookNo, propE(iLook), PropsFormat)
                                         Cells(7) = FormatCell(iLook, lookNo, propH(iLook), PropsFormat)
@@ -373,7 +373,7 @@ Namespace ZENDEZO
                                             nE = 0
                                             nFE = 0
                                             If ColumnIndex = 1 Then
-                                                For iSim = 1 To MarginTop
+                                                For iSim = 1 To SimulationCount
                                                     If simZ(iDel, iLook - lookNo, iSim) > .BE.HiBndZ(iLook) Then
                                                         nE += 1
                                                     ElseIf simZ(iDel, iLook - lookNo, iSim) < .BFE.LoBndZ(iLook) Then
@@ -381,7 +381,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             Else
-                                                For iSim = 1 To MarginTop
+                                                For iSim = 1 To SimulationCount
                                                     If stoppedE(iSim) = 0 Then
                                                         If simZ(iDel, iLook - lookNo, iSim) > .BE.HiBndZ(iLook) Then
                                                             nE += 1
@@ -407,8 +407,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            propE(iLook) = nE / MarginTop
-                                            propFE(iLook) = nFE / MarginTop
+                                            propE(iLook) = nE / SimulationCount
+                                            propFE(iLook) = nFE / SimulationCount
                                         End If
                                         Cells(5) = FormatCell(iLook, lookNo, propE(iLook), PropsFormat)
                                         Cells(7) = FormatCell(iLook, lookNo, propFE(iLook), PropsFormat)
@@ -422,7 +422,7 @@ Namespace ZENDEZO
                                             nE = 0
                                             nFE = 0
                                             If ColumnIndex = 1 Then
-                                                For iSim = 1 To MarginTop
+                                                For iSim = 1 To SimulationCount
                                                     If simZ(iDel, iLook - lookNo, iSim) < .BE.LoBndZ(iLook) Then
                                                         nE += 1
                                                     ElseIf simZ(iDel, iLook - lookNo, iSim) > .BFE.HiBndZ(iLook) Then
@@ -430,7 +430,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             Else
-                                                For iSim = 1 To MarginTop
+                                                For iSim = 1 To SimulationCount
                                                     If stoppedE(iSim) = 0 Then
                                                         If simZ(iDel, iLook - lookNo, iSim) < .BE.LoBndZ(iLook) Then
                                                             nE += 1
@@ -449,8 +449,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            propE(iLook) = nE / MarginTop
-                                            propFE(iLook) = nFE / MarginTop
+                                            propE(iLook) = nE / SimulationCount
+                                            propFE(iLook) = nFE / SimulationCount
                                         End If
                                         Cells(5) = FormatCell(iLook, lookNo, propE(iLook), PropsFormat)
                                         Cells(7) = FormatCell(iLook, lookNo, propFE(iLook), PropsFormat)
@@ -472,7 +472,7 @@ Namespace ZENDEZO
                                             nH = 0
                                             nFH = 0
                                             If ColumnIndex = 1 Then
-                                                For iSim = 1 To MarginTop
+                                                For iSim = 1 To SimulationCount
                                                     ' In per-look counting the two bound pairs are
                                                     ' checked independently. Within each pair the ElseIf
                                                     ' lets a replicate count toward only one side at a
@@ -489,7 +489,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             Else
-                                                For iSim = 1 To MarginTop
+                                                For iSim = 1 To SimulationCount
                                                     If stoppedE(iSim) = 0 Then
                                                         If simZ(iDel, iLook - lookNo, iSim) > .BE.HiBndZ(iLook) Then
                                                             nE += 1
@@ -555,10 +555,10 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            propE(iLook) = nE / MarginTop
-                                            propFE(iLook) = nFE / MarginTop
-                                            propH(iLook) = nH / MarginTop
-                                            propFH(iLook) = nFH / MarginTop
+                                            propE(iLook) = nE / SimulationCount
+                                            propFE(iLook) = nFE / SimulationCount
+                                            propH(iLook) = nH / SimulationCount
+                                            propFH(iLook) = nFH / SimulationCount
                                         End If
                                         Cells(5) = FormatCell(iLook, lookNo, propE(iLook), PropsFormat)
                                         Cells(7) = FormatCell(iLook, lookNo, propFE(iLook), PropsFormat)
@@ -579,7 +579,7 @@ Namespace ZENDEZO
                                             nH = 0
                                             nFH = 0
                                             If ColumnIndex = 1 Then
-                                                For iSim = 1 To MarginTop
+                                                For iSim = 1 To SimulationCount
                                                     If simZ(iDel, iLook - lookNo, iSim) < .BE.LoBndZ(iLook) Then
                                                         nE += 1
                                                     ElseIf simZ(iDel, iLook - lookNo, iSim) > .BFE.HiBndZ(iLook) Then
@@ -592,7 +592,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             Else
-                                                For iSim = 1 To MarginTop
+                                                For iSim = 1 To SimulationCount
                                                     If stoppedE(iSim) = 0 Then
                                                         If simZ(iDel, iLook - lookNo, iSim) < .BE.LoBndZ(iLook) Then
                                                             nE += 1
@@ -639,10 +639,10 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            propE(iLook) = nE / MarginTop
-                                            propFE(iLook) = nFE / MarginTop
-                                            propH(iLook) = nH / MarginTop
-                                            propFH(iLook) = nFH / MarginTop
+                                            propE(iLook) = nE / SimulationCount
+                                            propFE(iLook) = nFE / SimulationCount
+                                            propH(iLook) = nH / SimulationCount
+                                            propFH(iLook) = nFH / SimulationCount
                                         End If
                                         Cells(5) = FormatCell(iLook, lookNo, propE(iLook), PropsFormat)
                                         Cells(7) = FormatCell(iLook, lookNo, propFE(iLook), PropsFormat)

@@ -119,7 +119,7 @@ Partial Public NotInheritable Class GSOneProp
     Private GridLineCount As Integer
     Private TickCount As Integer
     Private MarginLeft As Integer
-    Private MarginTop As Integer
+    Private SimulationCount As Integer
     Private MarginRight As Integer
     Private _panelObjects() As Reporting2.PanelObjType
     Private Cells() As Object

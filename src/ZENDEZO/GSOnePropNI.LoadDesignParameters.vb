@@ -110,9 +110,9 @@ Namespace ZENDEZO
 				ShowSectionG = _panelObjects(178).V(0) 'Common Gamma
 				ShowSectionH = _panelObjects(312).V(0) 'Unequal Variance and Proportion
 			End If
-			Index = _panelObjects(320).V(0) ' Maximum Number of Subjects
+			SimulationCount = _panelObjects(320).V(0) ' Maximum Number of Subjects
 			' Values below 2 are replaced by 1000.
-			If Index < 2 Then Index = 1000
+			If SimulationCount < 2 Then SimulationCount = 1000
 			TickCount = _panelObjects(321).V(0) ' Maximum Number of treatments
 
 			TopTitleOptionA = _panelObjects(302).V(0) 'CROSSOVER Ordering

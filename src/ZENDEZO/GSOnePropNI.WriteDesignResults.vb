@@ -7,7 +7,7 @@ Namespace ZENDEZO
         '*********************GroupSeq Stuff***************************************************
         Private Sub WriteDesignResults(StartAnalPoint As Integer, ByRef Lo6 As Integer)
             ' Writes one report block per active Del entry. When StartAnalPoint is before the last
-            ' stage, it first simulates Index replicates of the remaining looks. It then reports,
+            ' stage, it first simulates SimulationCount replicates of the remaining looks. It then reports,
             ' per look, the bounds and the proportion of replicates crossing each one. At or past
             ' the last stage it writes only a header and a closing note per entry. Lo6 is returned
             ' through ByRef: it ends at _stageCount after a simulated table and at 1 in the
@@ -52,9 +52,9 @@ Namespace ZENDEZO
                     Stage_SampleSize(I) = _looks(StartAnalPoint).X1(I)
                 Next I
                 ' The dimensions are Del entry, look offset from StartAnalPoint (1 is the first
-                ' look after it), and replicate 1 to Index. Example: with 5 stages and
+                ' look after it), and replicate 1 to SimulationCount. Example: with 5 stages and
                 ' StartAnalPoint 2, offsets 1 to 3 hold looks 3 to 5.
-                ReDim ValueOfLooks(_looks(0).NumDels, _stageCount - StartAnalPoint, Index)
+                ReDim ValueOfLooks(_looks(0).NumDels, _stageCount - StartAnalPoint, SimulationCount)
                 For J = 1 To _looks(0).NumDels
                     ' Entry 1 runs only when DelDesignFlag is nonzero, and entry 2 only when
                     ' DelDataFlag is nonzero; any further entries always run. The report loops use
@@ -65,15 +65,15 @@ Namespace ZENDEZO
                     If J = 2 And _looks(0).DelDataFlag = 0 Then
                         Continue For
                     End If
-                    For SimBase = 1 To Index
-                        ' A progress note is written every 1000 replicates. With Index 4500, notes
+                    For SimBase = 1 To SimulationCount
+                        ' A progress note is written every 1000 replicates. With SimulationCount 4500, notes
                         ' appear at 1000, 2000, 3000 and 4000, and none for the last partial
                         ' block.
                         If SimBase Mod 1000 = 0 Then
                             With _panelForm
                                 StyleMapper.AppendLine(.RichTextBox_Notes,
                                                        StringTable.ReadString(1124510) & SimBase.ToString & StringTable.ReadString(49839) &
-                                                       Index.ToString & StringTable.ReadString(37224))
+                                                       SimulationCount.ToString & StringTable.ReadString(37224))
                             End With
                         End If
                         ' Re-creating the array for each replicate zero-fills it, so no draw from
@@ -140,10 +140,10 @@ Namespace ZENDEZO
                     ' each Del entry, so every replicate starts unflagged for that entry. The
                     ' TickCount 1 counting loops below never read them.
                     If TickCount = 0 Then
-                        ReDim YForRejOrNonBnd(Index)
-                        ReDim YForNonBnd(Index)
-                        ReDim ZForRejOrNonBnd(Index)
-                        ReDim ZForNonBnd(Index)
+                        ReDim YForRejOrNonBnd(SimulationCount)
+                        ReDim YForNonBnd(SimulationCount)
+                        ReDim ZForRejOrNonBnd(SimulationCount)
+                        ReDim ZForNonBnd(SimulationCount)
                     End If
                     ' The proportion arrays are re-created per entry. Looks up to StartAnalPoint
                     ' never receive a value and stay zero.
@@ -161,9 +161,9 @@ Namespace ZENDEZO
                             AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) &
                                                                 ListSamples.FormatNumberValue(_looks(StartAnalPoint).Del(DelIdx).Delta, StringTable.ReadString(181898)),
                                                                 0, Output)
-                            ' Index is the number of replicates behind every proportion in the
+                            ' SimulationCount is the number of replicates behind every proportion in the
                             ' table.
-                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(Index, 0), 0, Output, 3)
+                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(SimulationCount, 0), 0, Output, 3)
                             AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, Output, 3)
                             PlotFrameLayout.AddBindingRules(_looks(0), Output)
                             PlotFrameLayout.WriteDesignNotes(TickCount, _looks(0), Output)
@@ -339,19 +339,19 @@ Namespace ZENDEZO
                                             ' and is then flagged in YForRejOrNonBnd so later
                                             ' looks skip it. The per-look proportions are then
                                             ' exclusive and add up to the share of replicates that
-                                            ' ever crossed. Example with Index 10000: 300
+                                            ' ever crossed. Example with SimulationCount 10000: 300
                                             ' replicates are above the bound at look 2 and 450 at
                                             ' look 3, 250 of which were already above at look 2.
                                             ' TickCount 1 gives 0.03 and 0.045; the flagged path
                                             ' gives 0.03 and 0.02.
                                             If TickCount = 1 Then
-                                                For LoopI = 1 To Index
+                                                For LoopI = 1 To SimulationCount
                                                     If ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) > .BE.HiBndZ(Look) Then
                                                         CumulativeRejectCount = CumulativeRejectCount + 1
                                                     End If
                                                 Next
                                             Else
-                                                For LoopI = 1 To Index
+                                                For LoopI = 1 To SimulationCount
                                                     If YForRejOrNonBnd(LoopI) = 0 Then
                                                         If ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) > .BE.HiBndZ(Look) Then
                                                             CumulativeRejectCount = CumulativeRejectCount + 1
@@ -361,22 +361,22 @@ Namespace ZENDEZO
                                                 Next
                                             End If
                                             ' "/" on two Integers yields a Double, so 237 of 10000
-                                            ' gives 0.0237, not 0. If Index were 0 the loops would
+                                            ' gives 0.0237, not 0. If SimulationCount were 0 the loops would
                                             ' not run, and 0 / 0 would give NaN.
-                                            ValueOfJ(Look) = CumulativeRejectCount / Index
+                                            ValueOfJ(Look) = CumulativeRejectCount / SimulationCount
                                         End If
                                     Else
                                         _rowCells(4) = ListSamples.FormatNumberValue(TenToMissing(.BE.LoBndZ(Look)), LegendText)
                                         If Look > StartAnalPoint Then
                                             CumulativeRejectCount = 0
                                             If TickCount = 1 Then
-                                                For LoopI = 1 To Index
+                                                For LoopI = 1 To SimulationCount
                                                     If ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) < .BE.LoBndZ(Look) Then
                                                         CumulativeRejectCount = CumulativeRejectCount + 1
                                                     End If
                                                 Next
                                             Else
-                                                For LoopI = 1 To Index
+                                                For LoopI = 1 To SimulationCount
                                                     If YForRejOrNonBnd(LoopI) = 0 Then
                                                         If ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) < .BE.LoBndZ(Look) Then
                                                             CumulativeRejectCount = CumulativeRejectCount + 1
@@ -385,7 +385,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            ValueOfJ(Look) = CumulativeRejectCount / Index
+                                            ValueOfJ(Look) = CumulativeRejectCount / SimulationCount
                                         End If
                                     End If
                                     ' This cell is written for every look. At or before
@@ -411,7 +411,7 @@ Namespace ZENDEZO
                                             CumulativeRejectCount = 0
                                             CumulativeIncTBCount = 0
                                             If TickCount = 1 Then
-                                                For LoopI = 1 To Index
+                                                For LoopI = 1 To SimulationCount
                                                     If ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) > .BE.HiBndZ(Look) Then
                                                         CumulativeRejectCount = CumulativeRejectCount + 1
                                                     ElseIf ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) < .BH.LoBndZ(Look) Then
@@ -424,7 +424,7 @@ Namespace ZENDEZO
                                                 ' therefore does not stop a replicate from being
                                                 ' counted later for the other, and each replicate is
                                                 ' counted at most once per bound.
-                                                For LoopI = 1 To Index
+                                                For LoopI = 1 To SimulationCount
                                                     If YForRejOrNonBnd(LoopI) = 0 Then
                                                         If ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) > .BE.HiBndZ(Look) Then
                                                             CumulativeRejectCount = CumulativeRejectCount + 1
@@ -439,8 +439,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            ValueOfJ(Look) = CumulativeRejectCount / Index
-                                            ValueOfK(Look) = CumulativeIncTBCount / Index
+                                            ValueOfJ(Look) = CumulativeRejectCount / SimulationCount
+                                            ValueOfK(Look) = CumulativeIncTBCount / SimulationCount
                                         End If
                                         _rowCells(5) = FormatValue(Look, StartAnalPoint, ValueOfJ(Look), _propsActFormat)
                                         _rowCells(7) = FormatValue(Look, StartAnalPoint, ValueOfK(Look), _propsActFormat)
@@ -453,7 +453,7 @@ Namespace ZENDEZO
                                             CumulativeRejectCount = 0
                                             CumulativeIncTBCount = 0
                                             If TickCount = 1 Then
-                                                For LoopI = 1 To Index
+                                                For LoopI = 1 To SimulationCount
                                                     If ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) < .BE.LoBndZ(Look) Then
                                                         CumulativeRejectCount = CumulativeRejectCount + 1
                                                     ElseIf ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) > .BH.HiBndZ(Look) Then
@@ -461,7 +461,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             Else
-                                                For LoopI = 1 To Index
+                                                For LoopI = 1 To SimulationCount
                                                     If YForRejOrNonBnd(LoopI) = 0 Then
                                                         If ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) < .BE.LoBndZ(Look) Then
                                                             CumulativeRejectCount = CumulativeRejectCount + 1
@@ -476,8 +476,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            ValueOfJ(Look) = CumulativeRejectCount / Index
-                                            ValueOfK(Look) = CumulativeIncTBCount / Index
+                                            ValueOfJ(Look) = CumulativeRejectCount / SimulationCount
+                                            ValueOfK(Look) = CumulativeIncTBCount / SimulationCount
                                         End If
                                         _rowCells(5) = FormatValue(Look, StartAnalPoint, ValueOfJ(Look), _propsActFormat)
                                         _rowCells(7) = FormatValue(Look, StartAnalPoint, ValueOfK(Look), _propsActFormat)
@@ -497,7 +497,7 @@ Namespace ZENDEZO
                                             CumulativeRejectCount = 0
                                             CumulativeResFilCount = 0
                                             If TickCount = 1 Then
-                                                For LoopI = 1 To Index
+                                                For LoopI = 1 To SimulationCount
                                                     If ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) > .BE.HiBndZ(Look) Then
                                                         CumulativeRejectCount = CumulativeRejectCount + 1
                                                     ElseIf ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) < .BFE.LoBndZ(Look) Then
@@ -509,7 +509,7 @@ Namespace ZENDEZO
                                                 ' this look is flagged before the BFE test. With
                                                 ' BFE.Binding 0 it is then not counted for BFE at
                                                 ' the same look.
-                                                For LoopI = 1 To Index
+                                                For LoopI = 1 To SimulationCount
                                                     If YForRejOrNonBnd(LoopI) = 0 Then
                                                         If ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) > .BE.HiBndZ(Look) Then
                                                             CumulativeRejectCount = CumulativeRejectCount + 1
@@ -539,8 +539,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            ValueOfJ(Look) = CumulativeRejectCount / Index
-                                            ValueOfL(Look) = CumulativeResFilCount / Index
+                                            ValueOfJ(Look) = CumulativeRejectCount / SimulationCount
+                                            ValueOfL(Look) = CumulativeResFilCount / SimulationCount
                                         End If
                                         _rowCells(5) = FormatValue(Look, StartAnalPoint, ValueOfJ(Look), _propsActFormat)
                                         _rowCells(7) = FormatValue(Look, StartAnalPoint, ValueOfL(Look), _propsActFormat)
@@ -553,7 +553,7 @@ Namespace ZENDEZO
                                             CumulativeRejectCount = 0
                                             CumulativeResFilCount = 0
                                             If TickCount = 1 Then
-                                                For LoopI = 1 To Index
+                                                For LoopI = 1 To SimulationCount
                                                     If ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) < .BE.LoBndZ(Look) Then
                                                         CumulativeRejectCount = CumulativeRejectCount + 1
                                                     ElseIf ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) > .BFE.HiBndZ(Look) Then
@@ -561,7 +561,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             Else
-                                                For LoopI = 1 To Index
+                                                For LoopI = 1 To SimulationCount
                                                     If YForRejOrNonBnd(LoopI) = 0 Then
                                                         If ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) < .BE.LoBndZ(Look) Then
                                                             CumulativeRejectCount = CumulativeRejectCount + 1
@@ -580,8 +580,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            ValueOfJ(Look) = CumulativeRejectCount / Index
-                                            ValueOfL(Look) = CumulativeResFilCount / Index
+                                            ValueOfJ(Look) = CumulativeRejectCount / SimulationCount
+                                            ValueOfL(Look) = CumulativeResFilCount / SimulationCount
                                         End If
                                         _rowCells(5) = FormatValue(Look, StartAnalPoint, ValueOfJ(Look), _propsActFormat)
                                         _rowCells(7) = FormatValue(Look, StartAnalPoint, ValueOfL(Look), _propsActFormat)
@@ -612,7 +612,7 @@ Namespace ZENDEZO
                                             ' one count from each pair at the same look, but never
                                             ' to both counts of one pair.
                                             If TickCount = 1 Then
-                                                For LoopI = 1 To Index
+                                                For LoopI = 1 To SimulationCount
                                                     If ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) > .BE.HiBndZ(Look) Then
                                                         CumulativeRejectCount = CumulativeRejectCount + 1
                                                     ElseIf ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) < .BFE.LoBndZ(Look) Then
@@ -631,7 +631,7 @@ Namespace ZENDEZO
                                                 ' BE at a look is therefore never counted for BH at
                                                 ' that look. A BH crossing keeps it out of the BFE
                                                 ' and BFH counts from then on.
-                                                For LoopI = 1 To Index
+                                                For LoopI = 1 To SimulationCount
                                                     If YForRejOrNonBnd(LoopI) = 0 Then
                                                         If ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) > .BE.HiBndZ(Look) Then
                                                             CumulativeRejectCount = CumulativeRejectCount + 1
@@ -700,13 +700,13 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            ' The four proportions of Index are J for BE, L for
+                                            ' The four proportions of SimulationCount are J for BE, L for
                                             ' BFE, K for BH and M for BFH; they go to cells 5, 7,
                                             ' 9 and 11 in that order.
-                                            ValueOfJ(Look) = CumulativeRejectCount / Index
-                                            ValueOfL(Look) = CumulativeResFilCount / Index
-                                            ValueOfK(Look) = CumulativeIncTBCount / Index
-                                            ValueOfM(Look) = CumulativeIncFilCount / Index
+                                            ValueOfJ(Look) = CumulativeRejectCount / SimulationCount
+                                            ValueOfL(Look) = CumulativeResFilCount / SimulationCount
+                                            ValueOfK(Look) = CumulativeIncTBCount / SimulationCount
+                                            ValueOfM(Look) = CumulativeIncFilCount / SimulationCount
                                         End If
                                         _rowCells(5) = FormatValue(Look, StartAnalPoint, ValueOfJ(Look), _propsActFormat)
                                         _rowCells(7) = FormatValue(Look, StartAnalPoint, ValueOfL(Look), _propsActFormat)
@@ -726,7 +726,7 @@ Namespace ZENDEZO
                                             CumulativeIncTBCount = 0
                                             CumulativeIncFilCount = 0
                                             If TickCount = 1 Then
-                                                For LoopI = 1 To Index
+                                                For LoopI = 1 To SimulationCount
                                                     If ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) < .BE.LoBndZ(Look) Then
                                                         CumulativeRejectCount = CumulativeRejectCount + 1
                                                     ElseIf ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) > .BFE.HiBndZ(Look) Then
@@ -739,7 +739,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             Else
-                                                For LoopI = 1 To Index
+                                                For LoopI = 1 To SimulationCount
                                                     If YForRejOrNonBnd(LoopI) = 0 Then
                                                         If ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) < .BE.LoBndZ(Look) Then
                                                             CumulativeRejectCount = CumulativeRejectCount + 1
@@ -789,10 +789,10 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            ValueOfJ(Look) = CumulativeRejectCount / Index
-                                            ValueOfL(Look) = CumulativeResFilCount / Index
-                                            ValueOfK(Look) = CumulativeIncTBCount / Index
-                                            ValueOfM(Look) = CumulativeIncFilCount / Index
+                                            ValueOfJ(Look) = CumulativeRejectCount / SimulationCount
+                                            ValueOfL(Look) = CumulativeResFilCount / SimulationCount
+                                            ValueOfK(Look) = CumulativeIncTBCount / SimulationCount
+                                            ValueOfM(Look) = CumulativeIncFilCount / SimulationCount
                                         End If
                                         _rowCells(5) = FormatValue(Look, StartAnalPoint, ValueOfJ(Look), _propsActFormat)
                                         _rowCells(7) = FormatValue(Look, StartAnalPoint, ValueOfL(Look), _propsActFormat)
@@ -814,7 +814,7 @@ Namespace ZENDEZO
                                             CumulativeRejectCount = 0
                                             CumulativeResFilCount = 0
                                             If TickCount = 1 Then
-                                                For LoopI = 1 To Index
+                                                For LoopI = 1 To SimulationCount
                                                     If ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) > .BE.HiBndZ(Look) Then
                                                         CumulativeRejectCount = CumulativeRejectCount + 1
                                                     ElseIf ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) < .BFE.LoBndZ(Look) Then
@@ -822,7 +822,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             Else
-                                                For LoopI = 1 To Index
+                                                For LoopI = 1 To SimulationCount
                                                     If YForRejOrNonBnd(LoopI) = 0 Then
                                                         If ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) > .BE.HiBndZ(Look) Then
                                                             CumulativeRejectCount = CumulativeRejectCount + 1
@@ -841,8 +841,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            ValueOfJ(Look) = CumulativeRejectCount / Index
-                                            ValueOfL(Look) = CumulativeResFilCount / Index
+                                            ValueOfJ(Look) = CumulativeRejectCount / SimulationCount
+                                            ValueOfL(Look) = CumulativeResFilCount / SimulationCount
                                         End If
                                         _rowCells(5) = FormatValue(Look, StartAnalPoint, ValueOfJ(Look), _propsActFormat)
                                         _rowCells(7) = FormatValue(Look, StartAnalPoint, ValueOfL(Look), _propsActFormat)
@@ -853,7 +853,7 @@ Namespace ZENDEZO
                                             CumulativeRejectCount = 0
                                             CumulativeResFilCount = 0
                                             If TickCount = 1 Then
-                                                For LoopI = 1 To Index
+                                                For LoopI = 1 To SimulationCount
                                                     If ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) < .BE.LoBndZ(Look) Then
                                                         CumulativeRejectCount = CumulativeRejectCount + 1
                                                     ElseIf ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) > .BFE.HiBndZ(Look) Then
@@ -861,7 +861,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             Else
-                                                For LoopI = 1 To Index
+                                                For LoopI = 1 To SimulationCount
                                                     If YForRejOrNonBnd(LoopI) = 0 Then
                                                         If ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) < .BE.LoBndZ(Look) Then
                                                             CumulativeRejectCount = CumulativeRejectCount + 1
@@ -880,8 +880,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            ValueOfJ(Look) = CumulativeRejectCount / Index
-                                            ValueOfL(Look) = CumulativeResFilCount / Index
+                                            ValueOfJ(Look) = CumulativeRejectCount / SimulationCount
+                                            ValueOfL(Look) = CumulativeResFilCount / SimulationCount
                                         End If
                                         _rowCells(5) = FormatValue(Look, StartAnalPoint, ValueOfJ(Look), _propsActFormat)
                                         _rowCells(7) = FormatValue(Look, StartAnalPoint, ValueOfL(Look), _propsActFormat)
@@ -907,7 +907,7 @@ Namespace ZENDEZO
                                             CumulativeIncTBCount = 0
                                             CumulativeIncFilCount = 0
                                             If TickCount = 1 Then
-                                                For LoopI = 1 To Index
+                                                For LoopI = 1 To SimulationCount
                                                     If ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) > .BE.HiBndZ(Look) Then
                                                         CumulativeRejectCount = CumulativeRejectCount + 1
                                                     ElseIf ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) < .BFE.LoBndZ(Look) Then
@@ -920,7 +920,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             Else
-                                                For LoopI = 1 To Index
+                                                For LoopI = 1 To SimulationCount
                                                     If YForRejOrNonBnd(LoopI) = 0 Then
                                                         If ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) > .BE.HiBndZ(Look) Then
                                                             CumulativeRejectCount = CumulativeRejectCount + 1
@@ -970,10 +970,10 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            ValueOfJ(Look) = CumulativeRejectCount / Index
-                                            ValueOfL(Look) = CumulativeResFilCount / Index
-                                            ValueOfK(Look) = CumulativeIncTBCount / Index
-                                            ValueOfM(Look) = CumulativeIncFilCount / Index
+                                            ValueOfJ(Look) = CumulativeRejectCount / SimulationCount
+                                            ValueOfL(Look) = CumulativeResFilCount / SimulationCount
+                                            ValueOfK(Look) = CumulativeIncTBCount / SimulationCount
+                                            ValueOfM(Look) = CumulativeIncFilCount / SimulationCount
                                         End If
                                         _rowCells(5) = FormatValue(Look, StartAnalPoint, ValueOfJ(Look), _propsActFormat)
                                         _rowCells(7) = FormatValue(Look, StartAnalPoint, ValueOfL(Look), _propsActFormat)
@@ -990,7 +990,7 @@ Namespace ZENDEZO
                                             CumulativeIncTBCount = 0
                                             CumulativeIncFilCount = 0
                                             If TickCount = 1 Then
-                                                For LoopI = 1 To Index
+                                                For LoopI = 1 To SimulationCount
                                                     If ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) < .BE.LoBndZ(Look) Then
                                                         CumulativeRejectCount = CumulativeRejectCount + 1
                                                     ElseIf ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) > .BFE.HiBndZ(Look) Then
@@ -1003,7 +1003,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             Else
-                                                For LoopI = 1 To Index
+                                                For LoopI = 1 To SimulationCount
                                                     If YForRejOrNonBnd(LoopI) = 0 Then
                                                         If ValueOfLooks(DelIdx, Look - StartAnalPoint, LoopI) < .BE.LoBndZ(Look) Then
                                                             CumulativeRejectCount = CumulativeRejectCount + 1
@@ -1053,10 +1053,10 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            ValueOfJ(Look) = CumulativeRejectCount / Index
-                                            ValueOfL(Look) = CumulativeResFilCount / Index
-                                            ValueOfK(Look) = CumulativeIncTBCount / Index
-                                            ValueOfM(Look) = CumulativeIncFilCount / Index
+                                            ValueOfJ(Look) = CumulativeRejectCount / SimulationCount
+                                            ValueOfL(Look) = CumulativeResFilCount / SimulationCount
+                                            ValueOfK(Look) = CumulativeIncTBCount / SimulationCount
+                                            ValueOfM(Look) = CumulativeIncFilCount / SimulationCount
                                         End If
                                         _rowCells(5) = FormatValue(Look, StartAnalPoint, ValueOfJ(Look), _propsActFormat)
                                         _rowCells(7) = FormatValue(Look, StartAnalPoint, ValueOfL(Look), _propsActFormat)

@@ -111,7 +111,7 @@ Partial Public NotInheritable Class GSOnePropNI
 	Private [Option] As Integer
 	Private ExportMode As Integer
 	Private SortOrder As Integer
-	Private Index As Integer
+	Private SimulationCount As Integer
 	Private Total As Integer
 	Private _panelObjects() As Reporting.Reporting2.PanelObjType
 	Private _rowCells As Object()

@@ -95,10 +95,10 @@ Partial Public NotInheritable Class GSOnePropSM
             _showAlpha = _panelObjects(178).V(0)
             _showTimes = _panelObjects(312).V(0)
         End If
-        StartIndex = _panelObjects(320).V(0)
+        SimulationCount = _panelObjects(320).V(0)
         ' Any entry below 2, including 0 and negative values, is replaced by 1000.
-        If StartIndex < 2 Then
-            StartIndex = 1000
+        If SimulationCount < 2 Then
+            SimulationCount = 1000
         End If
         Precision = _panelObjects(321).V(0)
         _topStageFlag = _panelObjects(302).V(0)

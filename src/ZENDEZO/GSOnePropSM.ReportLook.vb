@@ -28,7 +28,7 @@ Partial Public NotInheritable Class GSOnePropSM
         Dim AccFlag() As Integer      ' simulation already stopped at the H boundary (1) or not (0)
         Dim AuxN1 As Integer
         Dim AuxN2 As Integer
-        ' Sized by the number of deltas, then the remaining looks, then the StartIndex
+        ' Sized by the number of deltas, then the remaining looks, then the SimulationCount
         ' simulations. Unused slots stay zero.
         Dim SimStat(,,) As Double     ' simulated test statistics by delta, look and simulation
         Dim SpareFlag1() As Integer
@@ -85,7 +85,7 @@ Partial Public NotInheritable Class GSOnePropSM
             ' The second index is the look counted from the current one. With 4 looks and
             ' StartIter 1, indices 1 to 3 hold looks 2 to 4, and the report reads them back as
             ' LookNo - StartIter.
-            ReDim SimStat(_looks(0).NumDels, _lookCount - StartIter, StartIndex)
+            ReDim SimStat(_looks(0).NumDels, _lookCount - StartIter, SimulationCount)
 
             ' These skip rules must stay identical to those in the report loop below. A skipped
             ' delta leaves its SimStat slice at zero, and the report would read those zeros as
@@ -98,12 +98,12 @@ Partial Public NotInheritable Class GSOnePropSM
                     Continue For
                 End If
 
-                For SimNo = 1 To StartIndex
+                For SimNo = 1 To SimulationCount
                     ' A progress line goes to the notes box every 1000 simulations of each delta.
-                    ' For example, StartIndex 5000 gives five lines per delta. Fewer than 1000
+                    ' For example, SimulationCount 5000 gives five lines per delta. Fewer than 1000
                     ' simulations give none.
                     If SimNo Mod 1000 = 0 Then
-                        StyleMapper.AppendLine(_hostPanel.RichTextBox_Notes, StringTable.ReadString(1124510) & SimNo.ToString() & StringTable.ReadString(49839) & StartIndex.ToString() & StringTable.ReadString(37224))
+                        StyleMapper.AppendLine(_hostPanel.RichTextBox_Notes, StringTable.ReadString(1124510) & SimNo.ToString() & StringTable.ReadString(49839) & SimulationCount.ToString() & StringTable.ReadString(37224))
                     End If
 
                     ' SimData is reallocated for each simulation, so no values carry over between
@@ -174,10 +174,10 @@ Partial Public NotInheritable Class GSOnePropSM
                 ' reaches the next. They are allocated only when Precision is 0 and read only in
                 ' the branches where Precision is not 1.
                 If Precision = 0 Then
-                    ReDim RejFlag(StartIndex)
-                    ReDim AccFlag(StartIndex)
-                    ReDim SpareFlag1(StartIndex)
-                    ReDim SpareFlag2(StartIndex)
+                    ReDim RejFlag(SimulationCount)
+                    ReDim AccFlag(SimulationCount)
+                    ReDim SpareFlag1(SimulationCount)
+                    ReDim SpareFlag2(SimulationCount)
                 End If
 
                 ' These arrays are reset for each delta. Entries for looks already reached are
@@ -196,7 +196,7 @@ Partial Public NotInheritable Class GSOnePropSM
                         TitleDone = 1
 
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(StartIter).Del(DelNo).Delta, StringTable.ReadString(181898)), 0, _outputBuffer)
-                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(StartIndex, 0), 0, _outputBuffer, 3)
+                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(SimulationCount, 0), 0, _outputBuffer, 3)
                         AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, _outputBuffer, 3)
                         PlotFrameLayout.AddBindingRules(_looks(0), _outputBuffer)
                         PlotFrameLayout.WriteDesignNotes(Precision, _looks(0), _outputBuffer)
@@ -330,7 +330,7 @@ Partial Public NotInheritable Class GSOnePropSM
                                         ' more than 1. RejFlag is neither read nor set in this
                                         ' branch.
                                         If Precision = 1 Then
-                                            For SimIdx = 1 To StartIndex
+                                            For SimIdx = 1 To SimulationCount
                                                 If SimStat(DelNo, LookNo - StartIter, SimIdx) > .BE.HiBndZ(LookNo) Then
                                                     RejCount = RejCount + 1
                                                 End If
@@ -341,7 +341,7 @@ Partial Public NotInheritable Class GSOnePropSM
                                             ' look, so each look's figure is the chance of
                                             ' stopping there for the first time, and the rejection
                                             ' figures for one delta sum to at most 1.
-                                            For SimIdx = 1 To StartIndex
+                                            For SimIdx = 1 To SimulationCount
                                                 If RejFlag(SimIdx) = 0 Then
                                                     If SimStat(DelNo, LookNo - StartIter, SimIdx) > .BE.HiBndZ(LookNo) Then
                                                         RejCount = RejCount + 1
@@ -352,22 +352,22 @@ Partial Public NotInheritable Class GSOnePropSM
                                         End If
                                         ' The count is divided by all simulations, not by paths
                                         ' still running, so the figure is unconditional. For
-                                        ' example, 250 new crossings out of StartIndex 10000 gives
+                                        ' example, 250 new crossings out of SimulationCount 10000 gives
                                         ' 0.025.
-                                        RejProb(LookNo) = RejCount / StartIndex
+                                        RejProb(LookNo) = RejCount / SimulationCount
                                     End If
                                 Else
                                     _rowValues(4) = ListSamples.FormatNumberValue(TenToMissing(.BE.LoBndZ(LookNo)), LegendText)
                                     If LookNo > StartIter Then
                                         RejCount = 0
                                         If Precision = 1 Then
-                                            For SimIdx = 1 To StartIndex
+                                            For SimIdx = 1 To SimulationCount
                                                 If SimStat(DelNo, LookNo - StartIter, SimIdx) < .BE.LoBndZ(LookNo) Then
                                                     RejCount = RejCount + 1
                                                 End If
                                             Next SimIdx
                                         Else
-                                            For SimIdx = 1 To StartIndex
+                                            For SimIdx = 1 To SimulationCount
                                                 If RejFlag(SimIdx) = 0 Then
                                                     If SimStat(DelNo, LookNo - StartIter, SimIdx) < .BE.LoBndZ(LookNo) Then
                                                         RejCount = RejCount + 1
@@ -376,7 +376,7 @@ Partial Public NotInheritable Class GSOnePropSM
                                                 End If
                                             Next SimIdx
                                         End If
-                                        RejProb(LookNo) = RejCount / StartIndex
+                                        RejProb(LookNo) = RejCount / SimulationCount
                                     End If
                                 End If
                                 ' Both the look and StartIter are passed, so the formatter can
@@ -403,7 +403,7 @@ Partial Public NotInheritable Class GSOnePropSM
                                         ' counts at a look, and the efficacy bound wins if both
                                         ' apply.
                                         If Precision = 1 Then
-                                            For SimIdx = 1 To StartIndex
+                                            For SimIdx = 1 To SimulationCount
                                                 If SimStat(DelNo, LookNo - StartIter, SimIdx) > .BE.HiBndZ(LookNo) Then
                                                     RejCount = RejCount + 1
                                                 ElseIf SimStat(DelNo, LookNo - StartIter, SimIdx) < .BH.LoBndZ(LookNo) Then
@@ -415,7 +415,7 @@ Partial Public NotInheritable Class GSOnePropSM
                                             ' separate flag arrays. A path that rejected at one
                                             ' look can still be counted as accepting at a later
                                             ' look, and the reverse.
-                                            For SimIdx = 1 To StartIndex
+                                            For SimIdx = 1 To SimulationCount
                                                 If RejFlag(SimIdx) = 0 Then
                                                     If SimStat(DelNo, LookNo - StartIter, SimIdx) > .BE.HiBndZ(LookNo) Then
                                                         RejCount = RejCount + 1
@@ -430,8 +430,8 @@ Partial Public NotInheritable Class GSOnePropSM
                                                 End If
                                             Next SimIdx
                                         End If
-                                        RejProb(LookNo) = RejCount / StartIndex
-                                        AccProb(LookNo) = AccCount / StartIndex
+                                        RejProb(LookNo) = RejCount / SimulationCount
+                                        AccProb(LookNo) = AccCount / SimulationCount
                                     End If
                                     _rowValues(5) = FormatBoundedValue(LookNo, StartIter, RejProb(LookNo), _propsActFormat)
                                     _rowValues(7) = FormatBoundedValue(LookNo, StartIter, AccProb(LookNo), _propsActFormat)
@@ -442,7 +442,7 @@ Partial Public NotInheritable Class GSOnePropSM
                                         RejCount = 0
                                         AccCount = 0
                                         If Precision = 1 Then
-                                            For SimIdx = 1 To StartIndex
+                                            For SimIdx = 1 To SimulationCount
                                                 If SimStat(DelNo, LookNo - StartIter, SimIdx) < .BE.LoBndZ(LookNo) Then
                                                     RejCount = RejCount + 1
                                                 ElseIf SimStat(DelNo, LookNo - StartIter, SimIdx) > .BH.HiBndZ(LookNo) Then
@@ -450,7 +450,7 @@ Partial Public NotInheritable Class GSOnePropSM
                                                 End If
                                             Next SimIdx
                                         Else
-                                            For SimIdx = 1 To StartIndex
+                                            For SimIdx = 1 To SimulationCount
                                                 If RejFlag(SimIdx) = 0 Then
                                                     If SimStat(DelNo, LookNo - StartIter, SimIdx) < .BE.LoBndZ(LookNo) Then
                                                         RejCount = RejCount + 1
@@ -465,8 +465,8 @@ Partial Public NotInheritable Class GSOnePropSM
                                                 End If
                                             Next SimIdx
                                         End If
-                                        RejProb(LookNo) = RejCount / StartIndex
-                                        AccProb(LookNo) = AccCount / StartIndex
+                                        RejProb(LookNo) = RejCount / SimulationCount
+                                        AccProb(LookNo) = AccCount / SimulationCount
                                     End If
                                     _rowValues(5) = FormatBoundedValue(LookNo, StartIter, RejProb(LookNo), _propsActFormat)
                                     _rowValues(7) = FormatBoundedValue(LookNo, StartIter, AccProb(LookNo), _propsActFormat)
@@ -483,7 +483,7 @@ Partial Public NotInheritable Class GSOnePropSM
                                         RejCount = 0
                                         FutCount = 0
                                         If Precision = 1 Then
-                                            For SimIdx = 1 To StartIndex
+                                            For SimIdx = 1 To SimulationCount
                                                 If SimStat(DelNo, LookNo - StartIter, SimIdx) > .BE.HiBndZ(LookNo) Then
                                                     RejCount = RejCount + 1
                                                 ElseIf SimStat(DelNo, LookNo - StartIter, SimIdx) < .BFE.LoBndZ(LookNo) Then
@@ -491,7 +491,7 @@ Partial Public NotInheritable Class GSOnePropSM
                                                 End If
                                             Next SimIdx
                                         Else
-                                            For SimIdx = 1 To StartIndex
+                                            For SimIdx = 1 To SimulationCount
                                                 If RejFlag(SimIdx) = 0 Then
                                                     If SimStat(DelNo, LookNo - StartIter, SimIdx) > .BE.HiBndZ(LookNo) Then
                                                         RejCount = RejCount + 1
@@ -519,8 +519,8 @@ Partial Public NotInheritable Class GSOnePropSM
                                                 End If
                                             Next SimIdx
                                         End If
-                                        RejProb(LookNo) = RejCount / StartIndex
-                                        FutProb(LookNo) = FutCount / StartIndex
+                                        RejProb(LookNo) = RejCount / SimulationCount
+                                        FutProb(LookNo) = FutCount / SimulationCount
                                     End If
                                     _rowValues(5) = FormatBoundedValue(LookNo, StartIter, RejProb(LookNo), _propsActFormat)
                                     _rowValues(7) = FormatBoundedValue(LookNo, StartIter, FutProb(LookNo), _propsActFormat)
@@ -531,7 +531,7 @@ Partial Public NotInheritable Class GSOnePropSM
                                         RejCount = 0
                                         FutCount = 0
                                         If Precision = 1 Then
-                                            For SimIdx = 1 To StartIndex
+                                            For SimIdx = 1 To SimulationCount
                                                 If SimStat(DelNo, LookNo - StartIter, SimIdx) < .BE.LoBndZ(LookNo) Then
                                                     RejCount = RejCount + 1
                                                 ElseIf SimStat(DelNo, LookNo - StartIter, SimIdx) > .BFE.HiBndZ(LookNo) Then
@@ -539,7 +539,7 @@ Partial Public NotInheritable Class GSOnePropSM
                                                 End If
                                             Next SimIdx
                                         Else
-                                            For SimIdx = 1 To StartIndex
+                                            For SimIdx = 1 To SimulationCount
                                                 If RejFlag(SimIdx) = 0 Then
                                                     If SimStat(DelNo, LookNo - StartIter, SimIdx) < .BE.LoBndZ(LookNo) Then
                                                         RejCount = RejCount + 1
@@ -558,8 +558,8 @@ Partial Public NotInheritable Class GSOnePropSM
                                                 End If
                                             Next SimIdx
                                         End If
-                                        RejProb(LookNo) = RejCount / StartIndex
-                                        FutProb(LookNo) = FutCount / StartIndex
+                                        RejProb(LookNo) = RejCount / SimulationCount
+                                        FutProb(LookNo) = FutCount / SimulationCount
                                     End If
                                     _rowValues(5) = FormatBoundedValue(LookNo, StartIter, RejProb(LookNo), _propsActFormat)
                                     _rowValues(7) = FormatBoundedValue(LookNo, StartIter, FutProb(LookNo), _propsActFormat)
@@ -586,7 +586,7 @@ Partial Public NotInheritable Class GSOnePropSM
                                         ' against BFH, are tested independently. One simulation
                                         ' can add to one count in each pair at the same look.
                                         If Precision = 1 Then
-                                            For SimIdx = 1 To StartIndex
+                                            For SimIdx = 1 To SimulationCount
                                                 If SimStat(DelNo, LookNo - StartIter, SimIdx) > .BE.HiBndZ(LookNo) Then
                                                     RejCount = RejCount + 1
                                                 ElseIf SimStat(DelNo, LookNo - StartIter, SimIdx) < .BFE.LoBndZ(LookNo) Then
@@ -599,7 +599,7 @@ Partial Public NotInheritable Class GSOnePropSM
                                                 End If
                                             Next SimIdx
                                         Else
-                                            For SimIdx = 1 To StartIndex
+                                            For SimIdx = 1 To SimulationCount
                                                 If RejFlag(SimIdx) = 0 Then
                                                     If SimStat(DelNo, LookNo - StartIter, SimIdx) > .BE.HiBndZ(LookNo) Then
                                                         RejCount = RejCount + 1
@@ -662,10 +662,10 @@ Partial Public NotInheritable Class GSOnePropSM
                                                 End If
                                             Next SimIdx
                                         End If
-                                        RejProb(LookNo) = RejCount / StartIndex
-                                        FutProb(LookNo) = FutCount / StartIndex
-                                        AccProb(LookNo) = AccCount / StartIndex
-                                        FutProb2(LookNo) = FutCount2 / StartIndex
+                                        RejProb(LookNo) = RejCount / SimulationCount
+                                        FutProb(LookNo) = FutCount / SimulationCount
+                                        AccProb(LookNo) = AccCount / SimulationCount
+                                        FutProb2(LookNo) = FutCount2 / SimulationCount
                                     End If
                                     _rowValues(5) = FormatBoundedValue(LookNo, StartIter, RejProb(LookNo), _propsActFormat)
                                     _rowValues(7) = FormatBoundedValue(LookNo, StartIter, FutProb(LookNo), _propsActFormat)
@@ -684,7 +684,7 @@ Partial Public NotInheritable Class GSOnePropSM
                                         AccCount = 0
                                         FutCount2 = 0
                                         If Precision = 1 Then
-                                            For SimIdx = 1 To StartIndex
+                                            For SimIdx = 1 To SimulationCount
                                                 If SimStat(DelNo, LookNo - StartIter, SimIdx) < .BE.LoBndZ(LookNo) Then
                                                     RejCount = RejCount + 1
                                                 ElseIf SimStat(DelNo, LookNo - StartIter, SimIdx) > .BFE.HiBndZ(LookNo) Then
@@ -697,7 +697,7 @@ Partial Public NotInheritable Class GSOnePropSM
                                                 End If
                                             Next SimIdx
                                         Else
-                                            For SimIdx = 1 To StartIndex
+                                            For SimIdx = 1 To SimulationCount
                                                 If RejFlag(SimIdx) = 0 Then
                                                     If SimStat(DelNo, LookNo - StartIter, SimIdx) < .BE.LoBndZ(LookNo) Then
                                                         RejCount = RejCount + 1
@@ -744,10 +744,10 @@ Partial Public NotInheritable Class GSOnePropSM
                                                 End If
                                             Next SimIdx
                                         End If
-                                        RejProb(LookNo) = RejCount / StartIndex
-                                        FutProb(LookNo) = FutCount / StartIndex
-                                        AccProb(LookNo) = AccCount / StartIndex
-                                        FutProb2(LookNo) = FutCount2 / StartIndex
+                                        RejProb(LookNo) = RejCount / SimulationCount
+                                        FutProb(LookNo) = FutCount / SimulationCount
+                                        AccProb(LookNo) = AccCount / SimulationCount
+                                        FutProb2(LookNo) = FutCount2 / SimulationCount
                                     End If
                                     _rowValues(5) = FormatBoundedValue(LookNo, StartIter, RejProb(LookNo), _propsActFormat)
                                     _rowValues(7) = FormatBoundedValue(LookNo, StartIter, FutProb(LookNo), _propsActFormat)
@@ -767,7 +767,7 @@ Partial Public NotInheritable Class GSOnePropSM
                                         RejCount = 0
                                         FutCount = 0
                                         If Precision = 1 Then
-                                            For SimIdx = 1 To StartIndex
+                                            For SimIdx = 1 To SimulationCount
                                                 If SimStat(DelNo, LookNo - StartIter, SimIdx) > .BE.HiBndZ(LookNo) Then
                                                     RejCount = RejCount + 1
                                                 ElseIf SimStat(DelNo, LookNo - StartIter, SimIdx) < .BFE.LoBndZ(LookNo) Then
@@ -775,7 +775,7 @@ Partial Public NotInheritable Class GSOnePropSM
                                                 End If
                                             Next SimIdx
                                         Else
-                                            For SimIdx = 1 To StartIndex
+                                            For SimIdx = 1 To SimulationCount
                                                 If RejFlag(SimIdx) = 0 Then
                                                     If SimStat(DelNo, LookNo - StartIter, SimIdx) > .BE.HiBndZ(LookNo) Then
                                                         RejCount = RejCount + 1
@@ -794,8 +794,8 @@ Partial Public NotInheritable Class GSOnePropSM
                                                 End If
                                             Next SimIdx
                                         End If
-                                        RejProb(LookNo) = RejCount / StartIndex
-                                        FutProb(LookNo) = FutCount / StartIndex
+                                        RejProb(LookNo) = RejCount / SimulationCount
+                                        FutProb(LookNo) = FutCount / SimulationCount
                                     End If
                                     _rowValues(5) = FormatBoundedValue(LookNo, StartIter, RejProb(LookNo), _propsActFormat)
                                     _rowValues(7) = FormatBoundedValue(LookNo, StartIter, FutProb(LookNo), _propsActFormat)
@@ -806,7 +806,7 @@ Partial Public NotInheritable Class GSOnePropSM
                                         RejCount = 0
                                         FutCount = 0
                                         If Precision = 1 Then
-                                            For SimIdx = 1 To StartIndex
+                                            For SimIdx = 1 To SimulationCount
                                                 If SimStat(DelNo, LookNo - StartIter, SimIdx) < .BE.LoBndZ(LookNo) Then
                                                     RejCount = RejCount + 1
                                                 ElseIf SimStat(DelNo, LookNo - StartIter, SimIdx) > .BFE.HiBndZ(LookNo) Then
@@ -814,7 +814,7 @@ Partial Public NotInheritable Class GSOnePropSM
                                                 End If
                                             Next SimIdx
                                         Else
-                                            For SimIdx = 1 To StartIndex
+                                            For SimIdx = 1 To SimulationCount
                                                 If RejFlag(SimIdx) = 0 Then
                                                     If SimStat(DelNo, LookNo - StartIter, SimIdx) < .BE.LoBndZ(LookNo) Then
                                                         RejCount = RejCount + 1
@@ -833,8 +833,8 @@ Partial Public NotInheritable Class GSOnePropSM
                                                 End If
                                             Next SimIdx
                                         End If
-                                        RejProb(LookNo) = RejCount / StartIndex
-                                        FutProb(LookNo) = FutCount / StartIndex
+                                        RejProb(LookNo) = RejCount / SimulationCount
+                                        FutProb(LookNo) = FutCount / SimulationCount
                                     End If
                                     _rowValues(5) = FormatBoundedValue(LookNo, StartIter, RejProb(LookNo), _propsActFormat)
                                     _rowValues(7) = FormatBoundedValue(LookNo, StartIter, FutProb(LookNo), _propsActFormat)
@@ -860,7 +860,7 @@ Partial Public NotInheritable Class GSOnePropSM
                                         AccCount = 0
                                         FutCount2 = 0
                                         If Precision = 1 Then
-                                            For SimIdx = 1 To StartIndex
+                                            For SimIdx = 1 To SimulationCount
                                                 If SimStat(DelNo, LookNo - StartIter, SimIdx) > .BE.HiBndZ(LookNo) Then
                                                     RejCount = RejCount + 1
                                                 ElseIf SimStat(DelNo, LookNo - StartIter, SimIdx) < .BFE.LoBndZ(LookNo) Then
@@ -873,7 +873,7 @@ Partial Public NotInheritable Class GSOnePropSM
                                                 End If
                                             Next SimIdx
                                         Else
-                                            For SimIdx = 1 To StartIndex
+                                            For SimIdx = 1 To SimulationCount
                                                 If RejFlag(SimIdx) = 0 Then
                                                     If SimStat(DelNo, LookNo - StartIter, SimIdx) > .BE.HiBndZ(LookNo) Then
                                                         RejCount = RejCount + 1
@@ -920,10 +920,10 @@ Partial Public NotInheritable Class GSOnePropSM
                                                 End If
                                             Next SimIdx
                                         End If
-                                        RejProb(LookNo) = RejCount / StartIndex
-                                        FutProb(LookNo) = FutCount / StartIndex
-                                        AccProb(LookNo) = AccCount / StartIndex
-                                        FutProb2(LookNo) = FutCount2 / StartIndex
+                                        RejProb(LookNo) = RejCount / SimulationCount
+                                        FutProb(LookNo) = FutCount / SimulationCount
+                                        AccProb(LookNo) = AccCount / SimulationCount
+                                        FutProb2(LookNo) = FutCount2 / SimulationCount
                                     End If
                                     _rowValues(5) = FormatBoundedValue(LookNo, StartIter, RejProb(LookNo), _propsActFormat)
                                     _rowValues(7) = FormatBoundedValue(LookNo, StartIter, FutProb(LookNo), _propsActFormat)
@@ -940,7 +940,7 @@ Partial Public NotInheritable Class GSOnePropSM
                                         AccCount = 0
                                         FutCount2 = 0
                                         If Precision = 1 Then
-                                            For SimIdx = 1 To StartIndex
+                                            For SimIdx = 1 To SimulationCount
                                                 If SimStat(DelNo, LookNo - StartIter, SimIdx) < .BE.LoBndZ(LookNo) Then
                                                     RejCount = RejCount + 1
                                                 ElseIf SimStat(DelNo, LookNo - StartIter, SimIdx) > .BFE.HiBndZ(LookNo) Then
@@ -953,7 +953,7 @@ Partial Public NotInheritable Class GSOnePropSM
                                                 End If
                                             Next SimIdx
                                         Else
-                                            For SimIdx = 1 To StartIndex
+                                            For SimIdx = 1 To SimulationCount
                                                 If RejFlag(SimIdx) = 0 Then
                                                     If SimStat(DelNo, LookNo - StartIter, SimIdx) < .BE.LoBndZ(LookNo) Then
                                                         RejCount = RejCount + 1
@@ -1000,10 +1000,10 @@ Partial Public NotInheritable Class GSOnePropSM
                                                 End If
                                             Next SimIdx
                                         End If
-                                        RejProb(LookNo) = RejCount / StartIndex
-                                        FutProb(LookNo) = FutCount / StartIndex
-                                        AccProb(LookNo) = AccCount / StartIndex
-                                        FutProb2(LookNo) = FutCount2 / StartIndex
+                                        RejProb(LookNo) = RejCount / SimulationCount
+                                        FutProb(LookNo) = FutCount / SimulationCount
+                                        AccProb(LookNo) = AccCount / SimulationCount
+                                        FutProb2(LookNo) = FutCount2 / SimulationCount
                                     End If
                                     _rowValues(5) = FormatBoundedValue(LookNo, StartIter, RejProb(LookNo), _propsActFormat)
                                     _rowValues(7) = FormatBoundedValue(LookNo, StartIter, FutProb(LookNo), _propsActFormat)

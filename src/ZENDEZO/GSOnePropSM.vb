@@ -131,7 +131,7 @@ Private _missingValue As Double
 Private ItemCount As Integer
 Private MinItems As Integer
 Private MaxItems As Integer
-Private StartIndex As Integer
+Private SimulationCount As Integer
 Private EndIndex As Integer
 Private _panelObjects() As Reporting.Reporting2.PanelObjType
 Private Selection As Integer

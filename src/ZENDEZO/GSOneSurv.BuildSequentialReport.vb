@@ -5,7 +5,7 @@ Partial Public NotInheritable Class GSOneSurv
 
     ''' <summary>
     ''' Writes, for each active scenario, a boundary table and an events table. When looks remain,
-    ''' it first simulates those looks for _pageCount replicates. BinsDone is ByRef. On return it
+    ''' it first simulates those looks for _simulationCount replicates. BinsDone is ByRef. On return it
     ''' holds the row count of the last table written: LastIndex here, or 1 when no look remains. If
     ''' every scenario is skipped, it keeps the caller's value.
     ''' </summary>
@@ -98,9 +98,9 @@ Partial Public NotInheritable Class GSOneSurv
 
             ' The first index is the scenario (1 to NumDels). The second is the offset K of a
             ' remaining look (1 to LastIndex - DosesDone). The third is the replicate (1 to
-            ' _pageCount). Index 0 in each dimension is never used. Rows for skipped scenarios
+            ' _simulationCount). Index 0 in each dimension is never used. Rows for skipped scenarios
             ' stay zero.
-            TestStatHold = New Double(Looks(0).NumDels, LastIndex - DosesDone, _pageCount) {}
+            TestStatHold = New Double(Looks(0).NumDels, LastIndex - DosesDone, _simulationCount) {}
             MissingCount = New Integer(Looks(0).NumDels, LastIndex - DosesDone) {}
             ZHold = New Double(Looks(0).NumDels, LastIndex - DosesDone) {}
 
@@ -129,13 +129,13 @@ Partial Public NotInheritable Class GSOneSurv
                     SimBins = Looks(0).Del(DelNum).M1
                 End If
 
-                For BinNum = 1 To _pageCount
+                For BinNum = 1 To _simulationCount
 
                     ' A progress line is written to the notes box every 1000 replicates. Runs with
                     ' fewer than 1000 replicates write none.
                     If BinNum Mod 1000 = 0 Then
                         With _panelForm
-                            Call StyleMapper.AppendLine(.RichTextBox_Notes, StringTable.ReadString(1124510) & BinNum.ToString & StringTable.ReadString(49839) & _pageCount.ToString & StringTable.ReadString(37224))
+                            Call StyleMapper.AppendLine(.RichTextBox_Notes, StringTable.ReadString(1124510) & BinNum.ToString & StringTable.ReadString(49839) & _simulationCount.ToString & StringTable.ReadString(37224))
                         End With
                     End If
 
@@ -251,7 +251,7 @@ Partial Public NotInheritable Class GSOneSurv
                     ' The sum becomes a replicate mean. For example, 10000 replicates with
                     ' CumulTime adding up to 1,520,000 give 152 at that look. The events table
                     ' shows this mean for looks not yet done.
-                    ZHold(DelNum, K) = ZHold(DelNum, K) / _pageCount
+                    ZHold(DelNum, K) = ZHold(DelNum, K) / _simulationCount
 
                 Next K
 
@@ -282,7 +282,7 @@ Partial Public NotInheritable Class GSOneSurv
                     ' The stop flags are created here, all zero, once per scenario. A replicate
                     ' retired under one scenario is therefore live again under the next. Only the
                     ' counting branches taken when _stageCount is not 1 read these flags.
-                    ReDim IDelStop(_pageCount), JDelStop(_pageCount), KDelStop(_pageCount), LDelStop(_pageCount)
+                    ReDim IDelStop(_simulationCount), JDelStop(_simulationCount), KDelStop(_simulationCount), LDelStop(_simulationCount)
 
                 End If
 
@@ -304,7 +304,7 @@ Partial Public NotInheritable Class GSOneSurv
                         cOutCount = 1
 
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(Looks(DosesDone).Del(M).Delta, StringTable.ReadString(181898)), 0, Output)
-                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_pageCount, "0"), 0, Output, 3)
+                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_simulationCount, "0"), 0, Output, 3)
                         AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, Output, 3)
 
                         ' The count of replicates whose statistic was missing is added up over all
@@ -474,7 +474,7 @@ Partial Public NotInheritable Class GSOneSurv
                                             ' add up.
                                             If _stageCount = 1 Then
 
-                                                For I = 1 To _pageCount
+                                                For I = 1 To _simulationCount
 
                                                     ' JN - DosesDone turns the absolute look into the
                                                     ' offset K used when the statistics were stored.
@@ -491,7 +491,7 @@ Partial Public NotInheritable Class GSOneSurv
 
                                             Else
 
-                                                For I = 1 To _pageCount
+                                                For I = 1 To _simulationCount
 
                                                     ' IDelStop marks a replicate that has already
                                                     ' crossed at an earlier look. JN runs upward and the
@@ -516,7 +516,7 @@ Partial Public NotInheritable Class GSOneSurv
 
                                             ' This is the share of replicates counted at this
                                             ' look. For example, 1234 of 10000 gives 0.1234.
-                                            CumulInc(JN) = BinOutNum / _pageCount
+                                            CumulInc(JN) = BinOutNum / _simulationCount
 
                                         End If
                                     Else
@@ -529,7 +529,7 @@ Partial Public NotInheritable Class GSOneSurv
 
                                             If _stageCount = 1 Then
 
-                                                For I = 1 To _pageCount
+                                                For I = 1 To _simulationCount
 
                                                     If TestStatHold(M, JN - DosesDone, I) < .BE.LoBndZ(JN) Then
 
@@ -541,7 +541,7 @@ Partial Public NotInheritable Class GSOneSurv
 
                                             Else
 
-                                                For I = 1 To _pageCount
+                                                For I = 1 To _simulationCount
 
                                                     If IDelStop(I) = 0 Then
 
@@ -557,7 +557,7 @@ Partial Public NotInheritable Class GSOneSurv
 
                                             End If
 
-                                            CumulInc(JN) = BinOutNum / _pageCount
+                                            CumulInc(JN) = BinOutNum / _simulationCount
 
                                         End If
 
@@ -592,7 +592,7 @@ Partial Public NotInheritable Class GSOneSurv
                                             ' against BH at this look.
                                             If _stageCount = 1 Then
 
-                                                For I = 1 To _pageCount
+                                                For I = 1 To _simulationCount
 
                                                     If TestStatHold(M, JN - DosesDone, I) > .BE.HiBndZ(JN) Then
 
@@ -608,7 +608,7 @@ Partial Public NotInheritable Class GSOneSurv
 
                                             Else
 
-                                                For I = 1 To _pageCount
+                                                For I = 1 To _simulationCount
 
                                                     If IDelStop(I) = 0 Then
 
@@ -641,8 +641,8 @@ Partial Public NotInheritable Class GSOneSurv
 
                                             End If
 
-                                            CumulInc(JN) = BinOutNum / _pageCount
-                                            CumulIncAvgZ(JN) = CumBin3 / _pageCount
+                                            CumulInc(JN) = BinOutNum / _simulationCount
+                                            CumulIncAvgZ(JN) = CumBin3 / _simulationCount
 
                                         End If
 
@@ -664,7 +664,7 @@ Partial Public NotInheritable Class GSOneSurv
 
                                             If _stageCount = 1 Then
 
-                                                For I = 1 To _pageCount
+                                                For I = 1 To _simulationCount
 
                                                     If TestStatHold(M, JN - DosesDone, I) < .BE.LoBndZ(JN) Then
 
@@ -680,7 +680,7 @@ Partial Public NotInheritable Class GSOneSurv
 
                                             Else
 
-                                                For I = 1 To _pageCount
+                                                For I = 1 To _simulationCount
 
                                                     If IDelStop(I) = 0 Then
 
@@ -707,8 +707,8 @@ Partial Public NotInheritable Class GSOneSurv
 
                                             End If
 
-                                            CumulInc(JN) = BinOutNum / _pageCount
-                                            CumulIncAvgZ(JN) = CumBin3 / _pageCount
+                                            CumulInc(JN) = BinOutNum / _simulationCount
+                                            CumulIncAvgZ(JN) = CumBin3 / _simulationCount
 
                                         End If
 
@@ -735,7 +735,7 @@ Partial Public NotInheritable Class GSOneSurv
 
                                             If _stageCount = 1 Then
 
-                                                For I = 1 To _pageCount
+                                                For I = 1 To _simulationCount
 
                                                     If TestStatHold(M, JN - DosesDone, I) > .BE.HiBndZ(JN) Then
 
@@ -751,7 +751,7 @@ Partial Public NotInheritable Class GSOneSurv
 
                                             Else
 
-                                                For I = 1 To _pageCount
+                                                For I = 1 To _simulationCount
 
                                                     If IDelStop(I) = 0 Then
 
@@ -800,8 +800,8 @@ Partial Public NotInheritable Class GSOneSurv
 
                                             End If
 
-                                            CumulInc(JN) = BinOutNum / _pageCount
-                                            CumulIncAvgN(JN) = CumBin2 / _pageCount
+                                            CumulInc(JN) = BinOutNum / _simulationCount
+                                            CumulIncAvgN(JN) = CumBin2 / _simulationCount
 
                                         End If
 
@@ -820,7 +820,7 @@ Partial Public NotInheritable Class GSOneSurv
 
                                             If _stageCount = 1 Then
 
-                                                For I = 1 To _pageCount
+                                                For I = 1 To _simulationCount
 
                                                     If TestStatHold(M, JN - DosesDone, I) < .BE.LoBndZ(JN) Then
 
@@ -836,7 +836,7 @@ Partial Public NotInheritable Class GSOneSurv
 
                                             Else
 
-                                                For I = 1 To _pageCount
+                                                For I = 1 To _simulationCount
 
                                                     If IDelStop(I) = 0 Then
 
@@ -875,8 +875,8 @@ Partial Public NotInheritable Class GSOneSurv
 
                                             End If
 
-                                            CumulInc(JN) = BinOutNum / _pageCount
-                                            CumulIncAvgN(JN) = CumBin2 / _pageCount
+                                            CumulInc(JN) = BinOutNum / _simulationCount
+                                            CumulIncAvgN(JN) = CumBin2 / _simulationCount
 
                                         End If
 
@@ -917,7 +917,7 @@ Partial Public NotInheritable Class GSOneSurv
                                                 ' against BFE, the other BH against BFH. A single
                                                 ' replicate can be counted once in each pair at the
                                                 ' same look.
-                                                For I = 1 To _pageCount
+                                                For I = 1 To _simulationCount
 
                                                     If TestStatHold(M, JN - DosesDone, I) > .BE.HiBndZ(JN) Then
 
@@ -943,7 +943,7 @@ Partial Public NotInheritable Class GSOneSurv
 
                                             Else
 
-                                                For I = 1 To _pageCount
+                                                For I = 1 To _simulationCount
 
                                                     If IDelStop(I) = 0 Then
 
@@ -1034,10 +1034,10 @@ Partial Public NotInheritable Class GSOneSurv
 
                                             End If
 
-                                            CumulInc(JN) = BinOutNum / _pageCount
-                                            CumulIncAvgN(JN) = CumBin2 / _pageCount
-                                            CumulIncAvgZ(JN) = CumBin3 / _pageCount
-                                            CumulIncAvgZ1(JN) = CumBin4 / _pageCount
+                                            CumulInc(JN) = BinOutNum / _simulationCount
+                                            CumulIncAvgN(JN) = CumBin2 / _simulationCount
+                                            CumulIncAvgZ(JN) = CumBin3 / _simulationCount
+                                            CumulIncAvgZ1(JN) = CumBin4 / _simulationCount
 
                                         End If
 
@@ -1065,7 +1065,7 @@ Partial Public NotInheritable Class GSOneSurv
 
                                             If _stageCount = 1 Then
 
-                                                For I = 1 To _pageCount
+                                                For I = 1 To _simulationCount
 
                                                     If TestStatHold(M, JN - DosesDone, I) < .BE.LoBndZ(JN) Then
 
@@ -1091,7 +1091,7 @@ Partial Public NotInheritable Class GSOneSurv
 
                                             Else
 
-                                                For I = 1 To _pageCount
+                                                For I = 1 To _simulationCount
 
                                                     If IDelStop(I) = 0 Then
 
@@ -1157,10 +1157,10 @@ Partial Public NotInheritable Class GSOneSurv
 
                                             End If
 
-                                            CumulInc(JN) = BinOutNum / _pageCount
-                                            CumulIncAvgN(JN) = CumBin2 / _pageCount
-                                            CumulIncAvgZ(JN) = CumBin3 / _pageCount
-                                            CumulIncAvgZ1(JN) = CumBin4 / _pageCount
+                                            CumulInc(JN) = BinOutNum / _simulationCount
+                                            CumulIncAvgN(JN) = CumBin2 / _simulationCount
+                                            CumulIncAvgZ(JN) = CumBin3 / _simulationCount
+                                            CumulIncAvgZ1(JN) = CumBin4 / _simulationCount
 
                                         End If
                                         _row(5) = FormatCell(JN, DosesDone, CumulInc(JN), PropsActFormat)
@@ -1191,7 +1191,7 @@ Partial Public NotInheritable Class GSOneSurv
 
                                             If _stageCount = 1 Then
 
-                                                For I = 1 To _pageCount
+                                                For I = 1 To _simulationCount
 
                                                     If TestStatHold(M, JN - DosesDone, I) > .BE.HiBndZ(JN) Then
 
@@ -1207,7 +1207,7 @@ Partial Public NotInheritable Class GSOneSurv
 
                                             Else
 
-                                                For I = 1 To _pageCount
+                                                For I = 1 To _simulationCount
 
                                                     If IDelStop(I) = 0 Then
 
@@ -1246,8 +1246,8 @@ Partial Public NotInheritable Class GSOneSurv
 
                                             End If
 
-                                            CumulInc(JN) = BinOutNum / _pageCount
-                                            CumulIncAvgN(JN) = CumBin2 / _pageCount
+                                            CumulInc(JN) = BinOutNum / _simulationCount
+                                            CumulIncAvgN(JN) = CumBin2 / _simulationCount
 
                                         End If
 
@@ -1266,7 +1266,7 @@ Partial Public NotInheritable Class GSOneSurv
 
                                             If _stageCount = 1 Then
 
-                                                For I = 1 To _pageCount
+                                                For I = 1 To _simulationCount
 
                                                     If TestStatHold(M, JN - DosesDone, I) < .BE.LoBndZ(JN) Then
 
@@ -1282,7 +1282,7 @@ Partial Public NotInheritable Class GSOneSurv
 
                                             Else
 
-                                                For I = 1 To _pageCount
+                                                For I = 1 To _simulationCount
 
                                                     If IDelStop(I) = 0 Then
 
@@ -1321,8 +1321,8 @@ Partial Public NotInheritable Class GSOneSurv
 
                                             End If
 
-                                            CumulInc(JN) = BinOutNum / _pageCount
-                                            CumulIncAvgN(JN) = CumBin2 / _pageCount
+                                            CumulInc(JN) = BinOutNum / _simulationCount
+                                            CumulIncAvgN(JN) = CumBin2 / _simulationCount
 
                                         End If
 
@@ -1351,7 +1351,7 @@ Partial Public NotInheritable Class GSOneSurv
                                             CumBin3 = 0
                                             CumBin4 = 0
                                             If _stageCount = 1 Then
-                                                For I = 1 To _pageCount
+                                                For I = 1 To _simulationCount
                                                     If TestStatHold(M, JN - DosesDone, I) > .BE.HiBndZ(JN) Then
                                                         BinOutNum = BinOutNum + 1
                                                     ElseIf TestStatHold(M, JN - DosesDone, I) < .BFE.LoBndZ(JN) Then
@@ -1364,7 +1364,7 @@ Partial Public NotInheritable Class GSOneSurv
                                                     End If
                                                 Next I
                                             Else
-                                                For I = 1 To _pageCount
+                                                For I = 1 To _simulationCount
                                                     If IDelStop(I) = 0 Then
                                                         If TestStatHold(M, JN - DosesDone, I) > .BE.HiBndZ(JN) Then
                                                             BinOutNum = BinOutNum + 1
@@ -1411,10 +1411,10 @@ Partial Public NotInheritable Class GSOneSurv
                                                     End If
                                                 Next I
                                             End If
-                                            CumulInc(JN) = BinOutNum / _pageCount
-                                            CumulIncAvgN(JN) = CumBin2 / _pageCount
-                                            CumulIncAvgZ(JN) = CumBin3 / _pageCount
-                                            CumulIncAvgZ1(JN) = CumBin4 / _pageCount
+                                            CumulInc(JN) = BinOutNum / _simulationCount
+                                            CumulIncAvgN(JN) = CumBin2 / _simulationCount
+                                            CumulIncAvgZ(JN) = CumBin3 / _simulationCount
+                                            CumulIncAvgZ1(JN) = CumBin4 / _simulationCount
                                         End If
                                         _row(5) = FormatCell(JN, DosesDone, CumulInc(JN), PropsActFormat)
                                         _row(7) = FormatCell(JN, DosesDone, CumulIncAvgN(JN), PropsActFormat)
@@ -1431,7 +1431,7 @@ Partial Public NotInheritable Class GSOneSurv
                                             CumBin3 = 0
                                             CumBin4 = 0
                                             If _stageCount = 1 Then
-                                                For I = 1 To _pageCount
+                                                For I = 1 To _simulationCount
                                                     If TestStatHold(M, JN - DosesDone, I) < .BE.LoBndZ(JN) Then
                                                         BinOutNum = BinOutNum + 1
                                                     ElseIf TestStatHold(M, JN - DosesDone, I) > .BFE.HiBndZ(JN) Then
@@ -1444,7 +1444,7 @@ Partial Public NotInheritable Class GSOneSurv
                                                     End If
                                                 Next I
                                             Else
-                                                For I = 1 To _pageCount
+                                                For I = 1 To _simulationCount
                                                     If IDelStop(I) = 0 Then
                                                         If TestStatHold(M, JN - DosesDone, I) < .BE.LoBndZ(JN) Then
                                                             BinOutNum = BinOutNum + 1
@@ -1491,10 +1491,10 @@ Partial Public NotInheritable Class GSOneSurv
                                                     End If
                                                 Next I
                                             End If
-                                            CumulInc(JN) = BinOutNum / _pageCount
-                                            CumulIncAvgN(JN) = CumBin2 / _pageCount
-                                            CumulIncAvgZ(JN) = CumBin3 / _pageCount
-                                            CumulIncAvgZ1(JN) = CumBin4 / _pageCount
+                                            CumulInc(JN) = BinOutNum / _simulationCount
+                                            CumulIncAvgN(JN) = CumBin2 / _simulationCount
+                                            CumulIncAvgZ(JN) = CumBin3 / _simulationCount
+                                            CumulIncAvgZ1(JN) = CumBin4 / _simulationCount
                                         End If
                                         _row(5) = FormatCell(JN, DosesDone, CumulInc(JN), PropsActFormat)
                                         _row(7) = FormatCell(JN, DosesDone, CumulIncAvgN(JN), PropsActFormat)
@@ -1537,7 +1537,7 @@ Partial Public NotInheritable Class GSOneSurv
                         cOutCount = 1
 
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1132646) & ListSamples.FormatNumberValue(Looks(DosesDone).Del(M).Delta, StringTable.ReadString(181898)), 0, Output)
-                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_pageCount, "0"), 0, Output, 3)
+                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_simulationCount, "0"), 0, Output, 3)
                         AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, Output, 3)
 
                         If M = 2 Then

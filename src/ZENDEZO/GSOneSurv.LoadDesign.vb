@@ -120,9 +120,9 @@ Partial Public NotInheritable Class GSOneSurv
             IncludeCurve = PanelObjects(312).V(0)
         End If
         ' Any page count below 2 is replaced with 1000.
-        _pageCount = PanelObjects(320).V(0)
-        If _pageCount < 2 Then
-            _pageCount = 1000
+        _simulationCount = PanelObjects(320).V(0)
+        If _simulationCount < 2 Then
+            _simulationCount = 1000
         End If
         _stageCount = PanelObjects(321).V(0)
 

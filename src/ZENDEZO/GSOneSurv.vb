@@ -114,7 +114,7 @@ Partial Public NotInheritable Class GSOneSurv
     Private _sectionCount As Integer
     Private _rowHeight As Integer
     Private _columnWidth As Integer
-    Private _pageCount As Integer
+    Private _simulationCount As Integer
     Private _marginLeft As Integer
     Private _marginRight As Integer
     Private _marginTop As Integer

@@ -77,7 +77,7 @@ Partial Public NotInheritable Class GSOneSurvNI
             HasRepeatTable = _panelObjects(178).V(0) : HasDetailTable = _panelObjects(312).V(0)
         End If
 
-        _hiddenRows = _panelObjects(320).V(0) : If _hiddenRows < 2 Then _hiddenRows = 1000
+        _simulationCount = _panelObjects(320).V(0) : If _simulationCount < 2 Then _simulationCount = 1000
         _pointCount = _panelObjects(321).V(0) : HasHazardSection = _panelObjects(302).V(0) : HasPanelSection = _panelObjects(303).V(0) : HasStageSection = _panelObjects(304).V(0)
         HasPlotSection = _panelObjects(305).V(0) : HasRatioSection = _panelObjects(306).V(0) : HasCurveSection = _panelObjects(307).V(0)
         If _panelObjects(17).V(0) <> 0 Or _panelObjects(18).V(0) <> 0 Or _panelObjects(19).V(0) <> 0 Then HasTrendSection = _panelObjects(313).V(0)

@@ -65,7 +65,7 @@ Partial Public NotInheritable Class GSOneSurvNI
             Next iObs
             ' Arrays are used from index 1. Their second dimension counts only the looks remaining
             ' after the current one.
-            ReDim zStats(Looks(0).NumDels, MaxStage - look, _hiddenRows)
+            ReDim zStats(Looks(0).NumDels, MaxStage - look, _simulationCount)
             ReDim failCount(Looks(0).NumDels, MaxStage - look)
             ReDim avgInfo(Looks(0).NumDels, MaxStage - look)
             ' Accrual time left after the current look. Example: AccrualRate 24 and
@@ -94,10 +94,10 @@ Partial Public NotInheritable Class GSOneSurvNI
                     meanTime1 = Looks(0).Del(iDel).M1
                 End If
 
-                For iRep = 1 To _hiddenRows
+                For iRep = 1 To _simulationCount
                     ' A progress note is written every 1000 replications.
                     If iRep Mod 1000 = 0 Then
-                        StyleMapper.AppendLine(PanelForm.RichTextBox_Notes, StringTable.ReadString(1124510) & iRep.ToString() & StringTable.ReadString(49839) & _hiddenRows.ToString() & StringTable.ReadString(37224))
+                        StyleMapper.AppendLine(PanelForm.RichTextBox_Notes, StringTable.ReadString(1124510) & iRep.ToString() & StringTable.ReadString(49839) & _simulationCount.ToString() & StringTable.ReadString(37224))
                     End If
                     ' The arrays are reallocated in every replication so that each starts from
                     ' zeroed data. Only the observed prefix is copied back in.
@@ -165,7 +165,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                         ' to the sum below.
                         zValue = PlotFrameLayout.ComputeObjectSignedStatisticMinus(nTotal, startTime, endTime, eventFlag, look + iLook, Looks(look).InfoPropsActTime, TimeScale, infoValue, Looks(0).Sig2K(0), Looks(0).AlternativeHypo, Looks(0).NIM)
                         ' A failed statistic is counted per scenario and per relative look. It is
-                        ' then stored as 0 rather than dropped, so every look keeps _hiddenRows
+                        ' then stored as 0 rather than dropped, so every look keeps _simulationCount
                         ' values and the probability denominators stay the same.
                         If zValue = -1.7E+308 Then
                             failCount(iDel, iLook) = failCount(iDel, iLook) + 1
@@ -179,7 +179,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                 For iLook = 1 To MaxStage - look
                     ' The average includes replications whose statistic failed. Example: a sum of
                     ' 4,500 over 1,000 replications gives an average information of 4.5.
-                    avgInfo(iDel, iLook) = avgInfo(iDel, iLook) / _hiddenRows
+                    avgInfo(iDel, iLook) = avgInfo(iDel, iLook) / _simulationCount
                 Next iLook
             Next iDel
         End If
@@ -202,10 +202,10 @@ Partial Public NotInheritable Class GSOneSurvNI
                 ' Stop flags are reallocated (cleared) only when _pointCount is 0. That happens
                 ' once per scenario, so stops from one scenario do not carry into the next.
                 If _pointCount = 0 Then
-                    ReDim stopFlag(_hiddenRows)
-                    ReDim stopFlagH(_hiddenRows)
-                    ReDim stopFlag3(_hiddenRows)
-                    ReDim stopFlag4(_hiddenRows)
+                    ReDim stopFlag(_simulationCount)
+                    ReDim stopFlagH(_simulationCount)
+                    ReDim stopFlag3(_simulationCount)
+                    ReDim stopFlag4(_simulationCount)
                 End If
                 ' The probability arrays are indexed by absolute stage. Entries at or before the
                 ' current look stay 0.
@@ -224,7 +224,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                     If printCount = 0 Or headerDone = 0 Then
                         headerDone = 1
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(Looks(look).Del(jDel).Delta, StringTable.ReadString(181898)), 0, Header)
-                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_hiddenRows, 0), 0, Header, 3)
+                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_simulationCount, 0), 0, Header, 3)
                         AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, Header, 3)
                         ' Failed statistic counts are summed over the remaining looks. A failure
                         ' section is added to the heading only when at least one failure occurred.
@@ -371,7 +371,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                                         ' later looks skip it and the per-look probabilities for
                                         ' one boundary add up to at most 1.
                                         If _pointCount = 1 Then
-                                            For iSim = 1 To _hiddenRows
+                                            For iSim = 1 To _simulationCount
                                                 ' zStats is indexed by the look relative to the
                                                 ' current one. Example: current look 2, stage 4
                                                 ' gives index 2.
@@ -380,7 +380,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                                                 End If
                                             Next iSim
                                         Else
-                                            For iSim = 1 To _hiddenRows
+                                            For iSim = 1 To _simulationCount
                                                 If stopFlag(iSim) = 0 Then
                                                     If zStats(jDel, iStage - look, iSim) > .BE.HiBndZ(iStage) Then
                                                         countE = countE + 1
@@ -392,20 +392,20 @@ Partial Public NotInheritable Class GSOneSurvNI
                                         ' The share of all replications, stopped or not, that
                                         ' crossed at this look. Example: 230 of 10,000 gives
                                         ' 0.023.
-                                        probE(iStage) = countE / _hiddenRows
+                                        probE(iStage) = countE / _simulationCount
                                     End If
                                 Else
                                     _rowValues(4) = ListSamples.FormatNumberValue(TenToMissing(.BE.LoBndZ(iStage)), _templateName)
                                     If iStage > look Then
                                         countE = 0
                                         If _pointCount = 1 Then
-                                            For iSim = 1 To _hiddenRows
+                                            For iSim = 1 To _simulationCount
                                                 If zStats(jDel, iStage - look, iSim) < .BE.LoBndZ(iStage) Then
                                                     countE = countE + 1
                                                 End If
                                             Next iSim
                                         Else
-                                            For iSim = 1 To _hiddenRows
+                                            For iSim = 1 To _simulationCount
                                                 If stopFlag(iSim) = 0 Then
                                                     If zStats(jDel, iStage - look, iSim) < .BE.LoBndZ(iStage) Then
                                                         countE = countE + 1
@@ -414,7 +414,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                                                 End If
                                             Next iSim
                                         End If
-                                        probE(iStage) = countE / _hiddenRows
+                                        probE(iStage) = countE / _simulationCount
                                     End If
                                 End If
                                 ' FormatOptionalValue receives the stage and the current look, as
@@ -442,7 +442,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                                         countE = 0
                                         countH = 0
                                         If _pointCount = 1 Then
-                                            For iSim = 1 To _hiddenRows
+                                            For iSim = 1 To _simulationCount
                                                 If zStats(jDel, iStage - look, iSim) > .BE.HiBndZ(iStage) Then
                                                     ' ElseIf means a replication counts toward at most
                                                     ' one of the two boundaries at a given look, and
@@ -453,7 +453,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                                                 End If
                                             Next iSim
                                         Else
-                                            For iSim = 1 To _hiddenRows
+                                            For iSim = 1 To _simulationCount
                                                 If stopFlag(iSim) = 0 Then
                                                     If zStats(jDel, iStage - look, iSim) > .BE.HiBndZ(iStage) Then
                                                         countE = countE + 1
@@ -472,8 +472,8 @@ Partial Public NotInheritable Class GSOneSurvNI
                                                 End If
                                             Next iSim
                                         End If
-                                        probE(iStage) = countE / _hiddenRows
-                                        probH(iStage) = countH / _hiddenRows
+                                        probE(iStage) = countE / _simulationCount
+                                        probH(iStage) = countH / _simulationCount
                                     End If
                                     _rowValues(5) = FormatOptionalValue(iStage, look, probE(iStage), _propsActFormat)
                                     _rowValues(7) = FormatOptionalValue(iStage, look, probH(iStage), _propsActFormat)
@@ -484,7 +484,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                                         countE = 0
                                         countH = 0
                                         If _pointCount = 1 Then
-                                            For iSim = 1 To _hiddenRows
+                                            For iSim = 1 To _simulationCount
                                                 If zStats(jDel, iStage - look, iSim) < .BE.LoBndZ(iStage) Then
                                                     countE = countE + 1
                                                 ElseIf zStats(jDel, iStage - look, iSim) > .BH.HiBndZ(iStage) Then
@@ -492,7 +492,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                                                 End If
                                             Next iSim
                                         Else
-                                            For iSim = 1 To _hiddenRows
+                                            For iSim = 1 To _simulationCount
                                                 If stopFlag(iSim) = 0 Then
                                                     If zStats(jDel, iStage - look, iSim) < .BE.LoBndZ(iStage) Then
                                                         countE = countE + 1
@@ -507,8 +507,8 @@ Partial Public NotInheritable Class GSOneSurvNI
                                                 End If
                                             Next iSim
                                         End If
-                                        probE(iStage) = countE / _hiddenRows
-                                        probH(iStage) = countH / _hiddenRows
+                                        probE(iStage) = countE / _simulationCount
+                                        probH(iStage) = countH / _simulationCount
                                     End If
                                     _rowValues(5) = FormatOptionalValue(iStage, look, probE(iStage), _propsActFormat)
                                     _rowValues(7) = FormatOptionalValue(iStage, look, probH(iStage), _propsActFormat)
@@ -528,7 +528,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                                         countE = 0
                                         countFE = 0
                                         If _pointCount = 1 Then
-                                            For iSim = 1 To _hiddenRows
+                                            For iSim = 1 To _simulationCount
                                                 If zStats(jDel, iStage - look, iSim) > .BE.HiBndZ(iStage) Then
                                                     countE = countE + 1
                                                 ElseIf zStats(jDel, iStage - look, iSim) < .BFE.LoBndZ(iStage) Then
@@ -536,7 +536,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                                                 End If
                                             Next iSim
                                         Else
-                                            For iSim = 1 To _hiddenRows
+                                            For iSim = 1 To _simulationCount
                                                 If stopFlag(iSim) = 0 Then
                                                     If zStats(jDel, iStage - look, iSim) > .BE.HiBndZ(iStage) Then
                                                         countE = countE + 1
@@ -559,8 +559,8 @@ Partial Public NotInheritable Class GSOneSurvNI
                                                 End If
                                             Next iSim
                                         End If
-                                        probE(iStage) = countE / _hiddenRows
-                                        probFE(iStage) = countFE / _hiddenRows
+                                        probE(iStage) = countE / _simulationCount
+                                        probFE(iStage) = countFE / _simulationCount
                                     End If
                                     _rowValues(5) = FormatOptionalValue(iStage, look, probE(iStage), _propsActFormat)
                                     _rowValues(7) = FormatOptionalValue(iStage, look, probFE(iStage), _propsActFormat)
@@ -571,7 +571,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                                         countE = 0
                                         countFE = 0
                                         If _pointCount = 1 Then
-                                            For iSim = 1 To _hiddenRows
+                                            For iSim = 1 To _simulationCount
                                                 If zStats(jDel, iStage - look, iSim) < .BE.LoBndZ(iStage) Then
                                                     countE = countE + 1
                                                 ElseIf zStats(jDel, iStage - look, iSim) > .BFE.HiBndZ(iStage) Then
@@ -579,7 +579,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                                                 End If
                                             Next iSim
                                         Else
-                                            For iSim = 1 To _hiddenRows
+                                            For iSim = 1 To _simulationCount
                                                 If stopFlag(iSim) = 0 Then
                                                     If zStats(jDel, iStage - look, iSim) < .BE.LoBndZ(iStage) Then
                                                         countE = countE + 1
@@ -598,8 +598,8 @@ Partial Public NotInheritable Class GSOneSurvNI
                                                 End If
                                             Next iSim
                                         End If
-                                        probE(iStage) = countE / _hiddenRows
-                                        probFE(iStage) = countFE / _hiddenRows
+                                        probE(iStage) = countE / _simulationCount
+                                        probFE(iStage) = countFE / _simulationCount
                                     End If
                                     _rowValues(5) = FormatOptionalValue(iStage, look, probE(iStage), _propsActFormat)
                                     _rowValues(7) = FormatOptionalValue(iStage, look, probFE(iStage), _propsActFormat)
@@ -630,7 +630,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                                         ' but one replication can count under both pairs at the
                                         ' same look.
                                         If _pointCount = 1 Then
-                                            For iSim = 1 To _hiddenRows
+                                            For iSim = 1 To _simulationCount
                                                 If zStats(jDel, iStage - look, iSim) > .BE.HiBndZ(iStage) Then
                                                     countE = countE + 1
                                                 ElseIf zStats(jDel, iStage - look, iSim) < .BFE.LoBndZ(iStage) Then
@@ -647,7 +647,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                                             ' futility. Moving them around changes which count
                                             ' gets a replication that crosses more than one
                                             ' boundary.
-                                            For iSim = 1 To _hiddenRows
+                                            For iSim = 1 To _simulationCount
                                                 If stopFlag(iSim) = 0 Then
                                                     If zStats(jDel, iStage - look, iSim) > .BE.HiBndZ(iStage) Then
                                                         countE = countE + 1
@@ -701,10 +701,10 @@ Partial Public NotInheritable Class GSOneSurvNI
                                                 End If
                                             Next iSim
                                         End If
-                                        probE(iStage) = countE / _hiddenRows
-                                        probFE(iStage) = countFE / _hiddenRows
-                                        probH(iStage) = countH / _hiddenRows
-                                        probFH(iStage) = countFH / _hiddenRows
+                                        probE(iStage) = countE / _simulationCount
+                                        probFE(iStage) = countFE / _simulationCount
+                                        probH(iStage) = countH / _simulationCount
+                                        probFH(iStage) = countFH / _simulationCount
                                     End If
                                     _rowValues(5) = FormatOptionalValue(iStage, look, probE(iStage), _propsActFormat)
                                     _rowValues(7) = FormatOptionalValue(iStage, look, probFE(iStage), _propsActFormat)
@@ -721,7 +721,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                                         countH = 0
                                         countFH = 0
                                         If _pointCount = 1 Then
-                                            For iSim = 1 To _hiddenRows
+                                            For iSim = 1 To _simulationCount
                                                 If zStats(jDel, iStage - look, iSim) < .BE.LoBndZ(iStage) Then
                                                     countE = countE + 1
                                                 ElseIf zStats(jDel, iStage - look, iSim) > .BFE.HiBndZ(iStage) Then
@@ -734,7 +734,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                                                 End If
                                             Next iSim
                                         Else
-                                            For iSim = 1 To _hiddenRows
+                                            For iSim = 1 To _simulationCount
                                                 If stopFlag(iSim) = 0 Then
                                                     If zStats(jDel, iStage - look, iSim) < .BE.LoBndZ(iStage) Then
                                                         countE = countE + 1
@@ -781,10 +781,10 @@ Partial Public NotInheritable Class GSOneSurvNI
                                                 End If
                                             Next iSim
                                         End If
-                                        probE(iStage) = countE / _hiddenRows
-                                        probFE(iStage) = countFE / _hiddenRows
-                                        probH(iStage) = countH / _hiddenRows
-                                        probFH(iStage) = countFH / _hiddenRows
+                                        probE(iStage) = countE / _simulationCount
+                                        probFE(iStage) = countFE / _simulationCount
+                                        probH(iStage) = countH / _simulationCount
+                                        probFH(iStage) = countFH / _simulationCount
                                     End If
                                     _rowValues(5) = FormatOptionalValue(iStage, look, probE(iStage), _propsActFormat)
                                     _rowValues(7) = FormatOptionalValue(iStage, look, probFE(iStage), _propsActFormat)
@@ -805,7 +805,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                                         countE = 0
                                         countFE = 0
                                         If _pointCount = 1 Then
-                                            For iSim = 1 To _hiddenRows
+                                            For iSim = 1 To _simulationCount
                                                 If zStats(jDel, iStage - look, iSim) > .BE.HiBndZ(iStage) Then
                                                     countE = countE + 1
                                                 ElseIf zStats(jDel, iStage - look, iSim) < .BFE.LoBndZ(iStage) Then
@@ -813,7 +813,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                                                 End If
                                             Next iSim
                                         Else
-                                            For iSim = 1 To _hiddenRows
+                                            For iSim = 1 To _simulationCount
                                                 If stopFlag(iSim) = 0 Then
                                                     If zStats(jDel, iStage - look, iSim) > .BE.HiBndZ(iStage) Then
                                                         countE = countE + 1
@@ -832,8 +832,8 @@ Partial Public NotInheritable Class GSOneSurvNI
                                                 End If
                                             Next iSim
                                         End If
-                                        probE(iStage) = countE / _hiddenRows
-                                        probFE(iStage) = countFE / _hiddenRows
+                                        probE(iStage) = countE / _simulationCount
+                                        probFE(iStage) = countFE / _simulationCount
                                     End If
                                     _rowValues(5) = FormatOptionalValue(iStage, look, probE(iStage), _propsActFormat)
                                     _rowValues(7) = FormatOptionalValue(iStage, look, probFE(iStage), _propsActFormat)
@@ -844,7 +844,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                                         countE = 0
                                         countFE = 0
                                         If _pointCount = 1 Then
-                                            For iSim = 1 To _hiddenRows
+                                            For iSim = 1 To _simulationCount
                                                 If zStats(jDel, iStage - look, iSim) < .BE.LoBndZ(iStage) Then
                                                     countE = countE + 1
                                                 ElseIf zStats(jDel, iStage - look, iSim) > .BFE.HiBndZ(iStage) Then
@@ -852,7 +852,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                                                 End If
                                             Next iSim
                                         Else
-                                            For iSim = 1 To _hiddenRows
+                                            For iSim = 1 To _simulationCount
                                                 If stopFlag(iSim) = 0 Then
                                                     If zStats(jDel, iStage - look, iSim) < .BE.LoBndZ(iStage) Then
                                                         countE = countE + 1
@@ -871,8 +871,8 @@ Partial Public NotInheritable Class GSOneSurvNI
                                                 End If
                                             Next iSim
                                         End If
-                                        probE(iStage) = countE / _hiddenRows
-                                        probFE(iStage) = countFE / _hiddenRows
+                                        probE(iStage) = countE / _simulationCount
+                                        probFE(iStage) = countFE / _simulationCount
                                     End If
                                     _rowValues(5) = FormatOptionalValue(iStage, look, probE(iStage), _propsActFormat)
                                     _rowValues(7) = FormatOptionalValue(iStage, look, probFE(iStage), _propsActFormat)
@@ -898,7 +898,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                                         countH = 0
                                         countFH = 0
                                         If _pointCount = 1 Then
-                                            For iSim = 1 To _hiddenRows
+                                            For iSim = 1 To _simulationCount
                                                 If zStats(jDel, iStage - look, iSim) > .BE.HiBndZ(iStage) Then
                                                     countE = countE + 1
                                                 ElseIf zStats(jDel, iStage - look, iSim) < .BFE.LoBndZ(iStage) Then
@@ -911,7 +911,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                                                 End If
                                             Next iSim
                                         Else
-                                            For iSim = 1 To _hiddenRows
+                                            For iSim = 1 To _simulationCount
                                                 If stopFlag(iSim) = 0 Then
                                                     If zStats(jDel, iStage - look, iSim) > .BE.HiBndZ(iStage) Then
                                                         countE = countE + 1
@@ -958,10 +958,10 @@ Partial Public NotInheritable Class GSOneSurvNI
                                                 End If
                                             Next iSim
                                         End If
-                                        probE(iStage) = countE / _hiddenRows
-                                        probFE(iStage) = countFE / _hiddenRows
-                                        probH(iStage) = countH / _hiddenRows
-                                        probFH(iStage) = countFH / _hiddenRows
+                                        probE(iStage) = countE / _simulationCount
+                                        probFE(iStage) = countFE / _simulationCount
+                                        probH(iStage) = countH / _simulationCount
+                                        probFH(iStage) = countFH / _simulationCount
                                     End If
                                     _rowValues(5) = FormatOptionalValue(iStage, look, probE(iStage), _propsActFormat)
                                     _rowValues(7) = FormatOptionalValue(iStage, look, probFE(iStage), _propsActFormat)
@@ -978,7 +978,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                                         countH = 0
                                         countFH = 0
                                         If _pointCount = 1 Then
-                                            For iSim = 1 To _hiddenRows
+                                            For iSim = 1 To _simulationCount
                                                 If zStats(jDel, iStage - look, iSim) < .BE.LoBndZ(iStage) Then
                                                     countE = countE + 1
                                                 ElseIf zStats(jDel, iStage - look, iSim) > .BFE.HiBndZ(iStage) Then
@@ -991,7 +991,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                                                 End If
                                             Next iSim
                                         Else
-                                            For iSim = 1 To _hiddenRows
+                                            For iSim = 1 To _simulationCount
                                                 If stopFlag(iSim) = 0 Then
                                                     If zStats(jDel, iStage - look, iSim) < .BE.LoBndZ(iStage) Then
                                                         countE = countE + 1
@@ -1038,10 +1038,10 @@ Partial Public NotInheritable Class GSOneSurvNI
                                                 End If
                                             Next iSim
                                         End If
-                                        probE(iStage) = countE / _hiddenRows
-                                        probFE(iStage) = countFE / _hiddenRows
-                                        probH(iStage) = countH / _hiddenRows
-                                        probFH(iStage) = countFH / _hiddenRows
+                                        probE(iStage) = countE / _simulationCount
+                                        probFE(iStage) = countFE / _simulationCount
+                                        probH(iStage) = countH / _simulationCount
+                                        probFH(iStage) = countFH / _simulationCount
                                     End If
                                     _rowValues(5) = FormatOptionalValue(iStage, look, probE(iStage), _propsActFormat)
                                     _rowValues(7) = FormatOptionalValue(iStage, look, probFE(iStage), _propsActFormat)
@@ -1073,7 +1073,7 @@ Partial Public NotInheritable Class GSOneSurvNI
                     If printCount = 0 Or headerDone = 0 Then
                         headerDone = 1
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1132646) & ListSamples.FormatNumberValue(Looks(look).Del(jDel).Delta, StringTable.ReadString(181898)), 0, Header)
-                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_hiddenRows, 0), 0, Header, 3)
+                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_simulationCount, 0), 0, Header, 3)
                         AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, Header, 3)
                         If jDel = 2 Then
                             If look > 0 Then

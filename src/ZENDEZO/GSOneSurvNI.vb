@@ -120,7 +120,7 @@ Partial Public NotInheritable Class GSOneSurvNI
 	Private _firstColumn As Integer
 	Private _lastColumn As Integer
 	Private _visibleRows As Integer
-	Private _hiddenRows As Integer
+	Private _simulationCount As Integer
 	Private _repeatCount As Integer
 	Private _offsetX As Integer
 	Private _offsetY As Integer

@@ -118,9 +118,9 @@ Partial Public NotInheritable Class GSOneSurvSM
                 _enableSampleSizePlot = CInt(_panelObjects(312).V(0))
             End If
 
-            _gridCount = CInt(_panelObjects(320).V(0))
+            _simulationCount = CInt(_panelObjects(320).V(0))
             ' A grid count below 2 is replaced by 1000.
-            If _gridCount < 2 Then _gridCount = 1000
+            If _simulationCount < 2 Then _simulationCount = 1000
             _columnIndex = CInt(_panelObjects(321).V(0))
             _topBoundaryCount = CInt(_panelObjects(302).V(0))
             _topRulerCount = CInt(_panelObjects(303).V(0))

@@ -76,7 +76,7 @@ Partial Public NotInheritable Class GSOneSurvSM
             ' N2 holds one statistic per (effect, look offset, run), where look offset k = LookNum
             ' − DelNum. For example, with DelNum = 2 and NumLooks = 5, look 4 is stored at k = 2,
             ' and k runs 1..3.
-            ReDim N2(Looks(0).NumDels, NumLooks - DelNum, _gridCount)
+            ReDim N2(Looks(0).NumDels, NumLooks - DelNum, _simulationCount)
             ReDim FailCount(Looks(0).NumDels, NumLooks - DelNum)
             ReDim PB(Looks(0).NumDels, NumLooks - DelNum)
 
@@ -111,13 +111,13 @@ Partial Public NotInheritable Class GSOneSurvSM
                 End If
 
                 ' Each run is one independent trial continuation. Crossing fractions later divide
-                ' by _gridCount, so every run must leave a value in N2 for each look.
-                For SimRun = 1 To _gridCount
+                ' by _simulationCount, so every run must leave a value in N2 for each look.
+                For SimRun = 1 To _simulationCount
 
                     ' Progress note every 1000 runs; for example 5000 runs give five notes, and
                     ' fewer than 1000 runs give none.
                     If SimRun Mod 1000 = 0 Then
-                        StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, StringTable.ReadString(1124510) & SimRun.ToString() & StringTable.ReadString(49839) & _gridCount.ToString() & StringTable.ReadString(37224))
+                        StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, StringTable.ReadString(1124510) & SimRun.ToString() & StringTable.ReadString(49839) & _simulationCount.ToString() & StringTable.ReadString(37224))
                     End If
 
                     ' Reallocating per run resets every slot to 0, so nothing from the previous
@@ -206,7 +206,7 @@ Partial Public NotInheritable Class GSOneSurvSM
                 ' Average over runs. For example, a sum of 4200 over 1000 runs gives 4.2 for that
                 ' look, which the second table shows for projected looks.
                 For k = 1 To NumLooks - DelNum
-                    PB(Del, k) = PB(Del, k) / _gridCount
+                    PB(Del, k) = PB(Del, k) / _simulationCount
                 Next k
 
             Next Del
@@ -241,10 +241,10 @@ Partial Public NotInheritable Class GSOneSurvSM
                 ' Crossed and Crossed2 record, per run, that the run has already stopped. They are
                 ' reallocated for each effect so one effect's stops never carry into the next.
                 If _columnIndex = 0 Then
-                    ReDim Crossed(_gridCount)
-                    ReDim Crossed2(_gridCount)
-                    ReDim Crossed3(_gridCount)
-                    ReDim Crossed4(_gridCount)
+                    ReDim Crossed(_simulationCount)
+                    ReDim Crossed2(_simulationCount)
+                    ReDim Crossed3(_simulationCount)
+                    ReDim Crossed4(_simulationCount)
                 End If
 
                 ' Fresh power arrays per effect. Looks already passed are never assigned here, so
@@ -265,7 +265,7 @@ Partial Public NotInheritable Class GSOneSurvSM
                         HeaderDone = 1
 
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(Looks(DelNum).Del(Del2).Delta, StringTable.ReadString(181898)), 0, _reportState)
-                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_gridCount, "0"), 0, _reportState, 3)
+                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_simulationCount, "0"), 0, _reportState, 3)
                         AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, _reportState, 3)
 
                         ' Sum of failures across the remaining looks of this effect; any failure
@@ -420,13 +420,13 @@ Partial Public NotInheritable Class GSOneSurvSM
                                         ' a run counts only at the first look it crosses, because
                                         ' Crossed stops it for later looks.
                                         If _columnIndex = 1 Then
-                                            For Sim = 1 To _gridCount
+                                            For Sim = 1 To _simulationCount
                                                 If N2(Del2, LookNum - DelNum, Sim) > .BE.HiBndZ(LookNum) Then
                                                     CountBE += 1
                                                 End If
                                             Next Sim
                                         Else
-                                            For Sim = 1 To _gridCount
+                                            For Sim = 1 To _simulationCount
                                                 If Crossed(Sim) = 0 Then
                                                     If N2(Del2, LookNum - DelNum, Sim) > .BE.HiBndZ(LookNum) Then
                                                         CountBE += 1
@@ -438,20 +438,20 @@ Partial Public NotInheritable Class GSOneSurvSM
                                         ' Crossing fraction at this look. For example, 250 of 1000
                                         ' runs gives 0.25. With first-crossing counting, these
                                         ' fractions add up to at most 1 across looks.
-                                        PowerE(LookNum) = CountBE / _gridCount
+                                        PowerE(LookNum) = CountBE / _simulationCount
                                     End If
                                 Else
                                     _rowValues(4) = ListSamples.FormatNumberValue(TenToMissing(.BE.LoBndZ(LookNum)), _dateText)
                                     If LookNum > DelNum Then
                                         CountBE = 0
                                         If _columnIndex = 1 Then
-                                            For Sim = 1 To _gridCount
+                                            For Sim = 1 To _simulationCount
                                                 If N2(Del2, LookNum - DelNum, Sim) < .BE.LoBndZ(LookNum) Then
                                                     CountBE += 1
                                                 End If
                                             Next Sim
                                         Else
-                                            For Sim = 1 To _gridCount
+                                            For Sim = 1 To _simulationCount
                                                 If Crossed(Sim) = 0 Then
                                                     If N2(Del2, LookNum - DelNum, Sim) < .BE.LoBndZ(LookNum) Then
                                                         CountBE += 1
@@ -460,7 +460,7 @@ Partial Public NotInheritable Class GSOneSurvSM
                                                 End If
                                             Next Sim
                                         End If
-                                        PowerE(LookNum) = CountBE / _gridCount
+                                        PowerE(LookNum) = CountBE / _simulationCount
                                     End If
                                 End If
                             End With
@@ -482,7 +482,7 @@ Partial Public NotInheritable Class GSOneSurvSM
                                         ' ElseIf, so a run above BE at this look is not also
                                         ' counted for BH.
                                         If _columnIndex = 1 Then
-                                            For Sim = 1 To _gridCount
+                                            For Sim = 1 To _simulationCount
                                                 If N2(Del2, LookNum - DelNum, Sim) > .BE.HiBndZ(LookNum) Then
                                                     CountBE += 1
                                                 ElseIf N2(Del2, LookNum - DelNum, Sim) < .BH.LoBndZ(LookNum) Then
@@ -493,7 +493,7 @@ Partial Public NotInheritable Class GSOneSurvSM
                                             ' Designs 2–3 track BE and BH with separate flags. A
                                             ' run stopped for BE can still be counted later for
                                             ' BH, and the reverse.
-                                            For Sim = 1 To _gridCount
+                                            For Sim = 1 To _simulationCount
                                                 If Crossed(Sim) = 0 Then
                                                     If N2(Del2, LookNum - DelNum, Sim) > .BE.HiBndZ(LookNum) Then
                                                         CountBE += 1
@@ -508,8 +508,8 @@ Partial Public NotInheritable Class GSOneSurvSM
                                                 End If
                                             Next Sim
                                         End If
-                                        PowerE(LookNum) = CountBE / _gridCount
-                                        PowerH(LookNum) = CountBH / _gridCount
+                                        PowerE(LookNum) = CountBE / _simulationCount
+                                        PowerH(LookNum) = CountBH / _simulationCount
                                     End If
                                     _rowValues(5) = FormatValue(LookNum, DelNum, PowerE(LookNum), _propsActSuffix)
                                     _rowValues(7) = FormatValue(LookNum, DelNum, PowerH(LookNum), _propsActSuffix)
@@ -520,7 +520,7 @@ Partial Public NotInheritable Class GSOneSurvSM
                                         CountBE = 0
                                         CountBH = 0
                                         If _columnIndex = 1 Then
-                                            For Sim = 1 To _gridCount
+                                            For Sim = 1 To _simulationCount
                                                 If N2(Del2, LookNum - DelNum, Sim) < .BE.LoBndZ(LookNum) Then
                                                     CountBE += 1
                                                 ElseIf N2(Del2, LookNum - DelNum, Sim) > .BH.HiBndZ(LookNum) Then
@@ -528,7 +528,7 @@ Partial Public NotInheritable Class GSOneSurvSM
                                                 End If
                                             Next Sim
                                         Else
-                                            For Sim = 1 To _gridCount
+                                            For Sim = 1 To _simulationCount
                                                 If Crossed(Sim) = 0 Then
                                                     If N2(Del2, LookNum - DelNum, Sim) < .BE.LoBndZ(LookNum) Then
                                                         CountBE += 1
@@ -543,8 +543,8 @@ Partial Public NotInheritable Class GSOneSurvSM
                                                 End If
                                             Next Sim
                                         End If
-                                        PowerE(LookNum) = CountBE / _gridCount
-                                        PowerH(LookNum) = CountBH / _gridCount
+                                        PowerE(LookNum) = CountBE / _simulationCount
+                                        PowerH(LookNum) = CountBH / _simulationCount
                                     End If
                                     _rowValues(5) = FormatValue(LookNum, DelNum, PowerE(LookNum), _propsActSuffix)
                                     _rowValues(7) = FormatValue(LookNum, DelNum, PowerH(LookNum), _propsActSuffix)
@@ -561,7 +561,7 @@ Partial Public NotInheritable Class GSOneSurvSM
                                         CountBE = 0
                                         CountBFE = 0
                                         If _columnIndex = 1 Then
-                                            For Sim = 1 To _gridCount
+                                            For Sim = 1 To _simulationCount
                                                 If N2(Del2, LookNum - DelNum, Sim) > .BE.HiBndZ(LookNum) Then
                                                     CountBE += 1
                                                 ElseIf N2(Del2, LookNum - DelNum, Sim) < .BFE.LoBndZ(LookNum) Then
@@ -569,7 +569,7 @@ Partial Public NotInheritable Class GSOneSurvSM
                                                 End If
                                             Next Sim
                                         Else
-                                            For Sim = 1 To _gridCount
+                                            For Sim = 1 To _simulationCount
                                                 If Crossed(Sim) = 0 Then
                                                     If N2(Del2, LookNum - DelNum, Sim) > .BE.HiBndZ(LookNum) Then
                                                         CountBE += 1
@@ -592,8 +592,8 @@ Partial Public NotInheritable Class GSOneSurvSM
                                                 End If
                                             Next Sim
                                         End If
-                                        PowerE(LookNum) = CountBE / _gridCount
-                                        PowerFE(LookNum) = CountBFE / _gridCount
+                                        PowerE(LookNum) = CountBE / _simulationCount
+                                        PowerFE(LookNum) = CountBFE / _simulationCount
                                     End If
                                     _rowValues(5) = FormatValue(LookNum, DelNum, PowerE(LookNum), _propsActSuffix)
                                     _rowValues(7) = FormatValue(LookNum, DelNum, PowerFE(LookNum), _propsActSuffix)
@@ -604,7 +604,7 @@ Partial Public NotInheritable Class GSOneSurvSM
                                         CountBE = 0
                                         CountBFE = 0
                                         If _columnIndex = 1 Then
-                                            For Sim = 1 To _gridCount
+                                            For Sim = 1 To _simulationCount
                                                 If N2(Del2, LookNum - DelNum, Sim) < .BE.LoBndZ(LookNum) Then
                                                     CountBE += 1
                                                 ElseIf N2(Del2, LookNum - DelNum, Sim) > .BFE.HiBndZ(LookNum) Then
@@ -612,7 +612,7 @@ Partial Public NotInheritable Class GSOneSurvSM
                                                 End If
                                             Next Sim
                                         Else
-                                            For Sim = 1 To _gridCount
+                                            For Sim = 1 To _simulationCount
                                                 If Crossed(Sim) = 0 Then
                                                     If N2(Del2, LookNum - DelNum, Sim) < .BE.LoBndZ(LookNum) Then
                                                         CountBE += 1
@@ -631,8 +631,8 @@ Partial Public NotInheritable Class GSOneSurvSM
                                                 End If
                                             Next Sim
                                         End If
-                                        PowerE(LookNum) = CountBE / _gridCount
-                                        PowerFE(LookNum) = CountBFE / _gridCount
+                                        PowerE(LookNum) = CountBE / _simulationCount
+                                        PowerFE(LookNum) = CountBFE / _simulationCount
                                     End If
                                     _rowValues(5) = FormatValue(LookNum, DelNum, PowerE(LookNum), _propsActSuffix)
                                     _rowValues(7) = FormatValue(LookNum, DelNum, PowerFE(LookNum), _propsActSuffix)
@@ -659,7 +659,7 @@ Partial Public NotInheritable Class GSOneSurvSM
                                         ' pair independently, so one run can add to one count in
                                         ' each pair at the same look.
                                         If _columnIndex = 1 Then
-                                            For Sim = 1 To _gridCount
+                                            For Sim = 1 To _simulationCount
                                                 If N2(Del2, LookNum - DelNum, Sim) > .BE.HiBndZ(LookNum) Then
                                                     CountBE += 1
                                                 ElseIf N2(Del2, LookNum - DelNum, Sim) < .BFE.LoBndZ(LookNum) Then
@@ -677,7 +677,7 @@ Partial Public NotInheritable Class GSOneSurvSM
                                             ' BFE/BFH. A run that stops on BE at this look is
                                             ' never counted for BH or the futility bounds at this
                                             ' look.
-                                            For Sim = 1 To _gridCount
+                                            For Sim = 1 To _simulationCount
                                                 If Crossed(Sim) = 0 Then
                                                     If N2(Del2, LookNum - DelNum, Sim) > .BE.HiBndZ(LookNum) Then
                                                         CountBE += 1
@@ -737,12 +737,12 @@ Partial Public NotInheritable Class GSOneSurvSM
                                                 End If
                                             Next Sim
                                         End If
-                                        ' All four fractions share the denominator _gridCount,
+                                        ' All four fractions share the denominator _simulationCount,
                                         ' including runs that stopped at earlier looks.
-                                        PowerE(LookNum) = CountBE / _gridCount
-                                        PowerFE(LookNum) = CountBFE / _gridCount
-                                        PowerH(LookNum) = CountBH / _gridCount
-                                        PowerFH(LookNum) = CountBFH / _gridCount
+                                        PowerE(LookNum) = CountBE / _simulationCount
+                                        PowerFE(LookNum) = CountBFE / _simulationCount
+                                        PowerH(LookNum) = CountBH / _simulationCount
+                                        PowerFH(LookNum) = CountBFH / _simulationCount
                                     End If
                                     _rowValues(5) = FormatValue(LookNum, DelNum, PowerE(LookNum), _propsActSuffix)
                                     _rowValues(7) = FormatValue(LookNum, DelNum, PowerFE(LookNum), _propsActSuffix)
@@ -762,7 +762,7 @@ Partial Public NotInheritable Class GSOneSurvSM
                                         CountBH = 0
                                         CountBFH = 0
                                         If _columnIndex = 1 Then
-                                            For Sim = 1 To _gridCount
+                                            For Sim = 1 To _simulationCount
                                                 If N2(Del2, LookNum - DelNum, Sim) < .BE.LoBndZ(LookNum) Then
                                                     CountBE += 1
                                                 ElseIf N2(Del2, LookNum - DelNum, Sim) > .BFE.HiBndZ(LookNum) Then
@@ -775,7 +775,7 @@ Partial Public NotInheritable Class GSOneSurvSM
                                                 End If
                                             Next Sim
                                         Else
-                                            For Sim = 1 To _gridCount
+                                            For Sim = 1 To _simulationCount
                                                 If Crossed(Sim) = 0 Then
                                                     If N2(Del2, LookNum - DelNum, Sim) < .BE.LoBndZ(LookNum) Then
                                                         CountBE += 1
@@ -822,10 +822,10 @@ Partial Public NotInheritable Class GSOneSurvSM
                                                 End If
                                             Next Sim
                                         End If
-                                        PowerE(LookNum) = CountBE / _gridCount
-                                        PowerFE(LookNum) = CountBFE / _gridCount
-                                        PowerH(LookNum) = CountBH / _gridCount
-                                        PowerFH(LookNum) = CountBFH / _gridCount
+                                        PowerE(LookNum) = CountBE / _simulationCount
+                                        PowerFE(LookNum) = CountBFE / _simulationCount
+                                        PowerH(LookNum) = CountBH / _simulationCount
+                                        PowerFH(LookNum) = CountBFH / _simulationCount
                                     End If
                                     _rowValues(5) = FormatValue(LookNum, DelNum, PowerE(LookNum), _propsActSuffix)
                                     _rowValues(7) = FormatValue(LookNum, DelNum, PowerFE(LookNum), _propsActSuffix)
@@ -846,7 +846,7 @@ Partial Public NotInheritable Class GSOneSurvSM
                                         CountBE = 0
                                         CountBFE = 0
                                         If _columnIndex = 1 Then
-                                            For Sim = 1 To _gridCount
+                                            For Sim = 1 To _simulationCount
                                                 If N2(Del2, LookNum - DelNum, Sim) > .BE.HiBndZ(LookNum) Then
                                                     CountBE += 1
                                                 ElseIf N2(Del2, LookNum - DelNum, Sim) < .BFE.LoBndZ(LookNum) Then
@@ -854,7 +854,7 @@ Partial Public NotInheritable Class GSOneSurvSM
                                                 End If
                                             Next Sim
                                         Else
-                                            For Sim = 1 To _gridCount
+                                            For Sim = 1 To _simulationCount
                                                 If Crossed(Sim) = 0 Then
                                                     If N2(Del2, LookNum - DelNum, Sim) > .BE.HiBndZ(LookNum) Then
                                                         CountBE += 1
@@ -873,8 +873,8 @@ Partial Public NotInheritable Class GSOneSurvSM
                                                 End If
                                             Next Sim
                                         End If
-                                        PowerE(LookNum) = CountBE / _gridCount
-                                        PowerFE(LookNum) = CountBFE / _gridCount
+                                        PowerE(LookNum) = CountBE / _simulationCount
+                                        PowerFE(LookNum) = CountBFE / _simulationCount
                                     End If
                                     _rowValues(5) = FormatValue(LookNum, DelNum, PowerE(LookNum), _propsActSuffix)
                                     _rowValues(7) = FormatValue(LookNum, DelNum, PowerFE(LookNum), _propsActSuffix)
@@ -885,7 +885,7 @@ Partial Public NotInheritable Class GSOneSurvSM
                                         CountBE = 0
                                         CountBFE = 0
                                         If _columnIndex = 1 Then
-                                            For Sim = 1 To _gridCount
+                                            For Sim = 1 To _simulationCount
                                                 If N2(Del2, LookNum - DelNum, Sim) < .BE.LoBndZ(LookNum) Then
                                                     CountBE += 1
                                                 ElseIf N2(Del2, LookNum - DelNum, Sim) > .BFE.HiBndZ(LookNum) Then
@@ -893,7 +893,7 @@ Partial Public NotInheritable Class GSOneSurvSM
                                                 End If
                                             Next Sim
                                         Else
-                                            For Sim = 1 To _gridCount
+                                            For Sim = 1 To _simulationCount
                                                 If Crossed(Sim) = 0 Then
                                                     If N2(Del2, LookNum - DelNum, Sim) < .BE.LoBndZ(LookNum) Then
                                                         CountBE += 1
@@ -912,8 +912,8 @@ Partial Public NotInheritable Class GSOneSurvSM
                                                 End If
                                             Next Sim
                                         End If
-                                        PowerE(LookNum) = CountBE / _gridCount
-                                        PowerFE(LookNum) = CountBFE / _gridCount
+                                        PowerE(LookNum) = CountBE / _simulationCount
+                                        PowerFE(LookNum) = CountBFE / _simulationCount
                                     End If
                                     _rowValues(5) = FormatValue(LookNum, DelNum, PowerE(LookNum), _propsActSuffix)
                                     _rowValues(7) = FormatValue(LookNum, DelNum, PowerFE(LookNum), _propsActSuffix)
@@ -939,7 +939,7 @@ Partial Public NotInheritable Class GSOneSurvSM
                                         CountBH = 0
                                         CountBFH = 0
                                         If _columnIndex = 1 Then
-                                            For Sim = 1 To _gridCount
+                                            For Sim = 1 To _simulationCount
                                                 If N2(Del2, LookNum - DelNum, Sim) > .BE.HiBndZ(LookNum) Then
                                                     CountBE += 1
                                                 ElseIf N2(Del2, LookNum - DelNum, Sim) < .BFE.LoBndZ(LookNum) Then
@@ -952,7 +952,7 @@ Partial Public NotInheritable Class GSOneSurvSM
                                                 End If
                                             Next Sim
                                         Else
-                                            For Sim = 1 To _gridCount
+                                            For Sim = 1 To _simulationCount
                                                 If Crossed(Sim) = 0 Then
                                                     If N2(Del2, LookNum - DelNum, Sim) > .BE.HiBndZ(LookNum) Then
                                                         CountBE += 1
@@ -999,10 +999,10 @@ Partial Public NotInheritable Class GSOneSurvSM
                                                 End If
                                             Next Sim
                                         End If
-                                        PowerE(LookNum) = CountBE / _gridCount
-                                        PowerFE(LookNum) = CountBFE / _gridCount
-                                        PowerH(LookNum) = CountBH / _gridCount
-                                        PowerFH(LookNum) = CountBFH / _gridCount
+                                        PowerE(LookNum) = CountBE / _simulationCount
+                                        PowerFE(LookNum) = CountBFE / _simulationCount
+                                        PowerH(LookNum) = CountBH / _simulationCount
+                                        PowerFH(LookNum) = CountBFH / _simulationCount
                                     End If
                                     _rowValues(5) = FormatValue(LookNum, DelNum, PowerE(LookNum), _propsActSuffix)
                                     _rowValues(7) = FormatValue(LookNum, DelNum, PowerFE(LookNum), _propsActSuffix)
@@ -1019,7 +1019,7 @@ Partial Public NotInheritable Class GSOneSurvSM
                                         CountBH = 0
                                         CountBFH = 0
                                         If _columnIndex = 1 Then
-                                            For Sim = 1 To _gridCount
+                                            For Sim = 1 To _simulationCount
                                                 If N2(Del2, LookNum - DelNum, Sim) < .BE.LoBndZ(LookNum) Then
                                                     CountBE += 1
                                                 ElseIf N2(Del2, LookNum - DelNum, Sim) > .BFE.HiBndZ(LookNum) Then
@@ -1032,7 +1032,7 @@ Partial Public NotInheritable Class GSOneSurvSM
                                                 End If
                                             Next Sim
                                         Else
-                                            For Sim = 1 To _gridCount
+                                            For Sim = 1 To _simulationCount
                                                 If Crossed(Sim) = 0 Then
                                                     If N2(Del2, LookNum - DelNum, Sim) < .BE.LoBndZ(LookNum) Then
                                                         CountBE += 1
@@ -1079,10 +1079,10 @@ Partial Public NotInheritable Class GSOneSurvSM
                                                 End If
                                             Next Sim
                                         End If
-                                        PowerE(LookNum) = CountBE / _gridCount
-                                        PowerFE(LookNum) = CountBFE / _gridCount
-                                        PowerH(LookNum) = CountBH / _gridCount
-                                        PowerFH(LookNum) = CountBFH / _gridCount
+                                        PowerE(LookNum) = CountBE / _simulationCount
+                                        PowerFE(LookNum) = CountBFE / _simulationCount
+                                        PowerH(LookNum) = CountBH / _simulationCount
+                                        PowerFH(LookNum) = CountBFH / _simulationCount
                                     End If
                                     _rowValues(5) = FormatValue(LookNum, DelNum, PowerE(LookNum), _propsActSuffix)
                                     _rowValues(7) = FormatValue(LookNum, DelNum, PowerFE(LookNum), _propsActSuffix)
@@ -1119,7 +1119,7 @@ Partial Public NotInheritable Class GSOneSurvSM
                         HeaderDone = 1
 
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1132646) & ListSamples.FormatNumberValue(Looks(DelNum).Del(Del2).Delta, StringTable.ReadString(181898)), 0, _reportState)
-                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_gridCount, "0"), 0, _reportState, 3)
+                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_simulationCount, "0"), 0, _reportState, 3)
                         AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, _reportState, 3)
 
                         If Del2 = 2 Then

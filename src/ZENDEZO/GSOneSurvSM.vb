@@ -178,7 +178,7 @@ Partial Public NotInheritable Class GSOneSurvSM
         Private _pixelHeight As Integer
         Private _markerSize As Integer
         Private _fontSize As Integer
-        Private _gridCount As Integer
+        Private _simulationCount As Integer
         Private _tickCount As Integer
         Private _barCount As Integer
         Private _legendCount As Integer

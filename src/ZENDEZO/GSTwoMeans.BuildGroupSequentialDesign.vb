@@ -91,10 +91,10 @@ Partial Public NotInheritable Class GSTwoMeans
             _printBoundaries = CInt(_panelObjects(178).V(0))
             _printTimes = CInt(_panelObjects(312).V(0))
         End If
-        IntSetting14 = CInt(_panelObjects(320).V(0))
+        SimulationCount = CInt(_panelObjects(320).V(0))
         ' A count of 0, 1 or any negative value falls back to 1000.
-        If IntSetting14 < 2 Then
-            IntSetting14 = 1000
+        If SimulationCount < 2 Then
+            SimulationCount = 1000
         End If
         IntSetting08 = CInt(_panelObjects(321).V(0))
         _topSectionA = CInt(_panelObjects(302).V(0))

@@ -94,7 +94,7 @@ Partial Public NotInheritable Class GSTwoMeans
     Private IntSetting11 As Integer
     Private IntSetting12 As Integer
     Private IntSetting13 As Integer
-    Private IntSetting14 As Integer
+    Private SimulationCount As Integer
     Private IntSetting15 As Integer
     Private _panelObjects As Reporting2.PanelObjType()
     Private _rowValues As Object()

@@ -98,9 +98,9 @@ Namespace ZENDEZO
                 _includeRiskTable = _panelObjects(312).V(0)
             End If
 
-            _rowSpacing = _panelObjects(320).V(0)
+            _simulationCount = _panelObjects(320).V(0)
             ' Any entry below 2, including 0 and 1, is replaced with 1000.
-            If _rowSpacing < 2 Then _rowSpacing = 1000
+            If _simulationCount < 2 Then _simulationCount = 1000
             _tickCount = _panelObjects(321).V(0)
 
             _showTitlePage = _panelObjects(302).V(0)

@@ -106,7 +106,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
     Private _looks() As LookType, _tertiaryFactors() As FactorType
     Private _exportFormat As String, _sheetName As String, _seriesName As String
     Private _pointSize As Integer, _missingValue As Double
-    Private _gridStep As Integer, _colorIndex As Integer, _sortOrder As Integer, _rowSpacing As Integer, _columnSpacing As Integer
+    Private _gridStep As Integer, _colorIndex As Integer, _sortOrder As Integer, _simulationCount As Integer, _columnSpacing As Integer
     Private _panelObjects() As PanelObjType
     Private _outputRow() As Object
     Private _dataCount As Integer, _variableName As String, _groupName As String, _pValue As Double

@@ -92,7 +92,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
 
             ' Upper bounds of ReDim are inclusive, and index 0 of every dimension stays unused.
             ' Delta position, remaining look and repetition each start at 1.
-            ReDim zStats(_looks(0).NumDels, _groupCount - currentLook, _rowSpacing)
+            ReDim zStats(_looks(0).NumDels, _groupCount - currentLook, _simulationCount)
 
             For dpos = 1 To _looks(0).NumDels
                 ' Position 1 holds the design assumptions and position 2 the data-based values,
@@ -100,14 +100,14 @@ Partial Public NotInheritable Class GSTwoMeansNI
                 If dpos = 1 And _looks(0).DelDesignFlag = 0 Then Continue For
                 If dpos = 2 And _looks(0).DelDataFlag = 0 Then Continue For
 
-                For rep = 1 To _rowSpacing
+                For rep = 1 To _simulationCount
 
                     ' A progress note is written every 1000 repetitions, so 5000 repetitions give
                     ' five notes and fewer than 1000 give none.
                     If rep Mod 1000 = 0 Then
                         frm = _panelForm
                         rtf = frm.RichTextBox_Notes
-                        StyleMapper.AppendLine(rtf, "Simulation " & rep.ToString & " of " & _rowSpacing.ToString & vbCrLf)
+                        StyleMapper.AppendLine(rtf, "Simulation " & rep.ToString & " of " & _simulationCount.ToString & vbCrLf)
                         frm.RichTextBox_Notes = rtf
                     End If
 
@@ -236,10 +236,10 @@ Partial Public NotInheritable Class GSTwoMeansNI
                 rowCount = 0
 
                 ' The stop flags are allocated fresh for each delta position only when _tickCount
-                ' is 0. Each entry is indexed by repetition, from 1 to _rowSpacing.
+                ' is 0. Each entry is indexed by repetition, from 1 to _simulationCount.
                 If _tickCount = 0 Then
-                    ReDim hitFlags(_rowSpacing)
-                    ReDim hitFlagsH(_rowSpacing)
+                    ReDim hitFlags(_simulationCount)
+                    ReDim hitFlagsH(_simulationCount)
                 End If
 
                 ' The rates are reset for each delta position. Entries for looks up to currentLook
@@ -258,7 +258,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
                         headerDone = 1
 
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(currentLook).Del(dpos).Delta, StringTable.ReadString(181898)), 0, _report)
-                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_rowSpacing, 0), 0, _report, 3)
+                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_simulationCount, 0), 0, _report, 3)
                         AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, _report, 3)
                         PlotFrameLayout.AddBindingRules(_looks(0), _report)
                         PlotFrameLayout.WriteDesignNotes(_tickCount, _looks(0), _report)
@@ -383,13 +383,13 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                         ' both looks in the first mode and only to look 2 in the
                                         ' second.
                                         If _tickCount = 1 Then
-                                            For sim = 1 To _rowSpacing
+                                            For sim = 1 To _simulationCount
                                                 If zStats(dpos, look - currentLook, sim) > .BE.HiBndZ(look) Then
                                                     countE += 1
                                                 End If
                                             Next sim
                                         Else
-                                            For sim = 1 To _rowSpacing
+                                            For sim = 1 To _simulationCount
                                                 If hitFlags(sim) = 0 Then
                                                     If zStats(dpos, look - currentLook, sim) > .BE.HiBndZ(look) Then
                                                         countE += 1
@@ -402,20 +402,20 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                         ' stopped at earlier looks, so they are unconditional.
                                         ' Under the first-crossing mode they add up across looks
                                         ' to the overall rejection probability.
-                                        powerE(look) = countE / _rowSpacing
+                                        powerE(look) = countE / _simulationCount
                                     End If
                                 Else
                                     _outputRow(4) = ListSamples.FormatNumberValue(TenToMissing(.BE.LoBndZ(look)), _descriptionText)
                                     If look > currentLook Then
                                         countE = 0
                                         If _tickCount = 1 Then
-                                            For sim = 1 To _rowSpacing
+                                            For sim = 1 To _simulationCount
                                                 If zStats(dpos, look - currentLook, sim) < .BE.LoBndZ(look) Then
                                                     countE += 1
                                                 End If
                                             Next sim
                                         Else
-                                            For sim = 1 To _rowSpacing
+                                            For sim = 1 To _simulationCount
                                                 If hitFlags(sim) = 0 Then
                                                     If zStats(dpos, look - currentLook, sim) < .BE.LoBndZ(look) Then
                                                         countE += 1
@@ -424,7 +424,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                                 End If
                                             Next sim
                                         End If
-                                        powerE(look) = countE / _rowSpacing
+                                        powerE(look) = countE / _simulationCount
                                     End If
                                 End If
                                 ' FormatValue is given look and currentLook along with the rate,
@@ -451,7 +451,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                         ' is not also counted for harm at the same look. Nothing
                                         ' carries over between looks in this mode.
                                         If _tickCount = 1 Then
-                                            For sim = 1 To _rowSpacing
+                                            For sim = 1 To _simulationCount
                                                 If zStats(dpos, look - currentLook, sim) > .BE.HiBndZ(look) Then
                                                     countE += 1
                                                 ElseIf zStats(dpos, look - currentLook, sim) < .BH.LoBndZ(look) Then
@@ -459,7 +459,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                                 End If
                                             Next sim
                                         Else
-                                            For sim = 1 To _rowSpacing
+                                            For sim = 1 To _simulationCount
                                                 If hitFlags(sim) = 0 Then
                                                     If zStats(dpos, look - currentLook, sim) > .BE.HiBndZ(look) Then
                                                         countE += 1
@@ -474,8 +474,8 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                                 End If
                                             Next sim
                                         End If
-                                        powerE(look) = countE / _rowSpacing
-                                        powerH(look) = countH / _rowSpacing
+                                        powerE(look) = countE / _simulationCount
+                                        powerH(look) = countH / _simulationCount
                                     End If
                                     _outputRow(5) = FormatValue(look, currentLook, powerE(look), _propsFormat)
                                     _outputRow(7) = FormatValue(look, currentLook, powerH(look), _propsFormat)
@@ -488,7 +488,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                         countE = 0
                                         countH = 0
                                         If _tickCount = 1 Then
-                                            For sim = 1 To _rowSpacing
+                                            For sim = 1 To _simulationCount
                                                 If zStats(dpos, look - currentLook, sim) < .BE.LoBndZ(look) Then
                                                     countE += 1
                                                 ElseIf zStats(dpos, look - currentLook, sim) > .BH.HiBndZ(look) Then
@@ -496,7 +496,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                                 End If
                                             Next sim
                                         Else
-                                            For sim = 1 To _rowSpacing
+                                            For sim = 1 To _simulationCount
                                                 If hitFlags(sim) = 0 Then
                                                     If zStats(dpos, look - currentLook, sim) < .BE.LoBndZ(look) Then
                                                         countE += 1
@@ -514,8 +514,8 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                                 End If
                                             Next sim
                                         End If
-                                        powerE(look) = countE / _rowSpacing
-                                        powerH(look) = countH / _rowSpacing
+                                        powerE(look) = countE / _simulationCount
+                                        powerH(look) = countH / _simulationCount
                                     End If
                                     _outputRow(5) = FormatValue(look, currentLook, powerE(look), _propsFormat)
                                     _outputRow(7) = FormatValue(look, currentLook, powerH(look), _propsFormat)
@@ -532,7 +532,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                         countE = 0
                                         countFE = 0
                                         If _tickCount = 1 Then
-                                            For sim = 1 To _rowSpacing
+                                            For sim = 1 To _simulationCount
                                                 If zStats(dpos, look - currentLook, sim) > .BE.HiBndZ(look) Then
                                                     countE += 1
                                                 ElseIf zStats(dpos, look - currentLook, sim) < .BFE.LoBndZ(look) Then
@@ -540,7 +540,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                                 End If
                                             Next sim
                                         Else
-                                            For sim = 1 To _rowSpacing
+                                            For sim = 1 To _simulationCount
                                                 If hitFlags(sim) = 0 Then
                                                     If zStats(dpos, look - currentLook, sim) > .BE.HiBndZ(look) Then
                                                         countE += 1
@@ -566,8 +566,8 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                                 End If
                                             Next sim
                                         End If
-                                        powerE(look) = countE / _rowSpacing
-                                        futilityE(look) = countFE / _rowSpacing
+                                        powerE(look) = countE / _simulationCount
+                                        futilityE(look) = countFE / _simulationCount
                                     End If
                                     _outputRow(5) = FormatValue(look, currentLook, powerE(look), _propsFormat)
                                     _outputRow(7) = FormatValue(look, currentLook, futilityE(look), _propsFormat)
@@ -578,7 +578,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                         countE = 0
                                         countFE = 0
                                         If _tickCount = 1 Then
-                                            For sim = 1 To _rowSpacing
+                                            For sim = 1 To _simulationCount
                                                 If zStats(dpos, look - currentLook, sim) < .BE.LoBndZ(look) Then
                                                     countE += 1
                                                 ElseIf zStats(dpos, look - currentLook, sim) > .BFE.HiBndZ(look) Then
@@ -586,7 +586,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                                 End If
                                             Next sim
                                         Else
-                                            For sim = 1 To _rowSpacing
+                                            For sim = 1 To _simulationCount
                                                 If hitFlags(sim) = 0 Then
                                                     If zStats(dpos, look - currentLook, sim) < .BE.LoBndZ(look) Then
                                                         countE += 1
@@ -605,8 +605,8 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                                 End If
                                             Next sim
                                         End If
-                                        powerE(look) = countE / _rowSpacing
-                                        futilityE(look) = countFE / _rowSpacing
+                                        powerE(look) = countE / _simulationCount
+                                        futilityE(look) = countFE / _simulationCount
                                     End If
                                     _outputRow(5) = FormatValue(look, currentLook, powerE(look), _propsFormat)
                                     _outputRow(7) = FormatValue(look, currentLook, futilityE(look), _propsFormat)
@@ -633,7 +633,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                             ' Efficacy with its futility bound, and harm with its
                                             ' futility bound, form two separate pairs. A run can
                                             ' count once in each pair at the same look.
-                                            For sim = 1 To _rowSpacing
+                                            For sim = 1 To _simulationCount
                                                 If zStats(dpos, look - currentLook, sim) > .BE.HiBndZ(look) Then
                                                     countE += 1
                                                 ElseIf zStats(dpos, look - currentLook, sim) < .BFE.LoBndZ(look) Then
@@ -646,7 +646,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                                 End If
                                             Next sim
                                         Else
-                                            For sim = 1 To _rowSpacing
+                                            For sim = 1 To _simulationCount
                                                 ' A single flag serves all four bounds in this
                                                 ' branch. Efficacy is tested before harm, and both
                                                 ' are tested before futility, so a run that crosses
@@ -712,10 +712,10 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                                 End If
                                             Next sim
                                         End If
-                                        powerE(look) = countE / _rowSpacing
-                                        futilityE(look) = countFE / _rowSpacing
-                                        powerH(look) = countH / _rowSpacing
-                                        futilityH(look) = countFH / _rowSpacing
+                                        powerE(look) = countE / _simulationCount
+                                        futilityE(look) = countFE / _simulationCount
+                                        powerH(look) = countH / _simulationCount
+                                        futilityH(look) = countFH / _simulationCount
                                     End If
                                     _outputRow(5) = FormatValue(look, currentLook, powerE(look), _propsFormat)
                                     _outputRow(7) = FormatValue(look, currentLook, futilityE(look), _propsFormat)
@@ -732,7 +732,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                         countH = 0
                                         countFH = 0
                                         If _tickCount = 1 Then
-                                            For sim = 1 To _rowSpacing
+                                            For sim = 1 To _simulationCount
                                                 If zStats(dpos, look - currentLook, sim) < .BE.LoBndZ(look) Then
                                                     countE += 1
                                                 ElseIf zStats(dpos, look - currentLook, sim) > .BFE.HiBndZ(look) Then
@@ -745,7 +745,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                                 End If
                                             Next sim
                                         Else
-                                            For sim = 1 To _rowSpacing
+                                            For sim = 1 To _simulationCount
                                                 If hitFlags(sim) = 0 Then
                                                     If zStats(dpos, look - currentLook, sim) < .BE.LoBndZ(look) Then
                                                         countE += 1
@@ -797,10 +797,10 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                                 End If
                                             Next sim
                                         End If
-                                        powerE(look) = countE / _rowSpacing
-                                        futilityE(look) = countFE / _rowSpacing
-                                        powerH(look) = countH / _rowSpacing
-                                        futilityH(look) = countFH / _rowSpacing
+                                        powerE(look) = countE / _simulationCount
+                                        futilityE(look) = countFE / _simulationCount
+                                        powerH(look) = countH / _simulationCount
+                                        futilityH(look) = countFH / _simulationCount
                                     End If
                                     _outputRow(5) = FormatValue(look, currentLook, powerE(look), _propsFormat)
                                     _outputRow(7) = FormatValue(look, currentLook, futilityE(look), _propsFormat)
@@ -822,7 +822,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                         countE = 0
                                         countFE = 0
                                         If _tickCount = 1 Then
-                                            For sim = 1 To _rowSpacing
+                                            For sim = 1 To _simulationCount
                                                 If zStats(dpos, look - currentLook, sim) > .BE.HiBndZ(look) Then
                                                     countE += 1
                                                 ElseIf zStats(dpos, look - currentLook, sim) < .BFE.LoBndZ(look) Then
@@ -830,7 +830,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                                 End If
                                             Next sim
                                         Else
-                                            For sim = 1 To _rowSpacing
+                                            For sim = 1 To _simulationCount
                                                 If hitFlags(sim) = 0 Then
                                                     If zStats(dpos, look - currentLook, sim) > .BE.HiBndZ(look) Then
                                                         countE += 1
@@ -852,8 +852,8 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                                 End If
                                             Next sim
                                         End If
-                                        powerE(look) = countE / _rowSpacing
-                                        futilityE(look) = countFE / _rowSpacing
+                                        powerE(look) = countE / _simulationCount
+                                        futilityE(look) = countFE / _simulationCount
                                     End If
                                     _outputRow(5) = FormatValue(look, currentLook, powerE(look), _propsFormat)
                                     _outputRow(7) = FormatValue(look, currentLook, futilityE(look), _propsFormat)
@@ -864,7 +864,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                         countE = 0
                                         countFE = 0
                                         If _tickCount = 1 Then
-                                            For sim = 1 To _rowSpacing
+                                            For sim = 1 To _simulationCount
                                                 If zStats(dpos, look - currentLook, sim) < .BE.LoBndZ(look) Then
                                                     countE += 1
                                                 ElseIf zStats(dpos, look - currentLook, sim) > .BFE.HiBndZ(look) Then
@@ -872,7 +872,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                                 End If
                                             Next sim
                                         Else
-                                            For sim = 1 To _rowSpacing
+                                            For sim = 1 To _simulationCount
                                                 If hitFlags(sim) = 0 Then
                                                     If zStats(dpos, look - currentLook, sim) < .BE.LoBndZ(look) Then
                                                         countE += 1
@@ -893,8 +893,8 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                                 End If
                                             Next sim
                                         End If
-                                        powerE(look) = countE / _rowSpacing
-                                        futilityE(look) = countFE / _rowSpacing
+                                        powerE(look) = countE / _simulationCount
+                                        futilityE(look) = countFE / _simulationCount
                                     End If
                                     _outputRow(5) = FormatValue(look, currentLook, powerE(look), _propsFormat)
                                     _outputRow(7) = FormatValue(look, currentLook, futilityE(look), _propsFormat)
@@ -918,7 +918,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                         countH = 0
                                         countFH = 0
                                         If _tickCount = 1 Then
-                                            For sim = 1 To _rowSpacing
+                                            For sim = 1 To _simulationCount
                                                 If zStats(dpos, look - currentLook, sim) > .BE.HiBndZ(look) Then
                                                     countE += 1
                                                 ElseIf zStats(dpos, look - currentLook, sim) < .BFE.LoBndZ(look) Then
@@ -931,7 +931,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                                 End If
                                             Next sim
                                         Else
-                                            For sim = 1 To _rowSpacing
+                                            For sim = 1 To _simulationCount
                                                 If hitFlags(sim) = 0 Then
                                                     If zStats(dpos, look - currentLook, sim) > .BE.HiBndZ(look) Then
                                                         countE += 1
@@ -978,10 +978,10 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                                 End If
                                             Next sim
                                         End If
-                                        powerE(look) = countE / _rowSpacing
-                                        futilityE(look) = countFE / _rowSpacing
-                                        powerH(look) = countH / _rowSpacing
-                                        futilityH(look) = countFH / _rowSpacing
+                                        powerE(look) = countE / _simulationCount
+                                        futilityE(look) = countFE / _simulationCount
+                                        powerH(look) = countH / _simulationCount
+                                        futilityH(look) = countFH / _simulationCount
                                     End If
                                     _outputRow(5) = FormatValue(look, currentLook, powerE(look), _propsFormat)
                                     _outputRow(7) = FormatValue(look, currentLook, futilityE(look), _propsFormat)
@@ -998,7 +998,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                         countH = 0
                                         countFH = 0
                                         If _tickCount = 1 Then
-                                            For sim = 1 To _rowSpacing
+                                            For sim = 1 To _simulationCount
                                                 If zStats(dpos, look - currentLook, sim) < .BE.LoBndZ(look) Then
                                                     countE += 1
                                                 ElseIf zStats(dpos, look - currentLook, sim) > .BFE.HiBndZ(look) Then
@@ -1011,7 +1011,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                                 End If
                                             Next sim
                                         Else
-                                            For sim = 1 To _rowSpacing
+                                            For sim = 1 To _simulationCount
                                                 If hitFlags(sim) = 0 Then
                                                     If zStats(dpos, look - currentLook, sim) < .BE.LoBndZ(look) Then
                                                         countE += 1
@@ -1058,10 +1058,10 @@ Partial Public NotInheritable Class GSTwoMeansNI
                                                 End If
                                             Next sim
                                         End If
-                                        powerE(look) = countE / _rowSpacing
-                                        futilityE(look) = countFE / _rowSpacing
-                                        powerH(look) = countH / _rowSpacing
-                                        futilityH(look) = countFH / _rowSpacing
+                                        powerE(look) = countE / _simulationCount
+                                        futilityE(look) = countFE / _simulationCount
+                                        powerH(look) = countH / _simulationCount
+                                        futilityH(look) = countFH / _simulationCount
                                     End If
                                     _outputRow(5) = FormatValue(look, currentLook, powerE(look), _propsFormat)
                                     _outputRow(7) = FormatValue(look, currentLook, futilityE(look), _propsFormat)

@@ -98,10 +98,10 @@ Partial Public NotInheritable Class GSTwoMeansSM
             _enableSectionEight = _panelObjects(178).V(0)
             _enableSectionNine = _panelObjects(312).V(0)
         End If
-        _gridRows = _panelObjects(320).V(0)
+        _simulationCount = _panelObjects(320).V(0)
         ' A row count of 0 or 1 falls back to 1000.
-        If _gridRows < 2 Then
-            _gridRows = 1000
+        If _simulationCount < 2 Then
+            _simulationCount = 1000
         End If
         _tailMode = _panelObjects(321).V(0)
         _topBlockOne = _panelObjects(302).V(0)

@@ -59,7 +59,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
             Next
             ' The stage dimension holds only the stages after the current look. Offset 1 stands
             ' for look + 1.
-            ReDim zStats(_looks(0).NumDels, GroupCount - look, _gridRows)
+            ReDim zStats(_looks(0).NumDels, GroupCount - look, _simulationCount)
             ' Deltas skipped here leave their zStats slices at 0. The report loop below must skip
             ' exactly the same deltas, or it would tally crossings for all-zero statistics. Deltas
             ' numbered 3 and above are never skipped.
@@ -70,11 +70,11 @@ Partial Public NotInheritable Class GSTwoMeansSM
                 If delSim = 2 And _looks(0).DelDataFlag = 0 Then
                     Continue For
                 End If
-                For rep = 1 To _gridRows
+                For rep = 1 To _simulationCount
                     ' A progress line goes to the notes box every 1000 replicates. With fewer than
                     ' 1000 replicates, no line appears.
                     If rep Mod 1000 = 0 Then
-                        StyleMapper.AppendLine(PlotPanel.RichTextBox_Notes, StringTable.ReadString(1124510) & rep.ToString() & StringTable.ReadString(49839) & _gridRows.ToString() & StringTable.ReadString(37224))
+                        StyleMapper.AppendLine(PlotPanel.RichTextBox_Notes, StringTable.ReadString(1124510) & rep.ToString() & StringTable.ReadString(49839) & _simulationCount.ToString() & StringTable.ReadString(37224))
                     End If
                     ' A fresh array is created for each replicate, so no draws carry over from the
                     ' previous one.
@@ -191,10 +191,10 @@ Partial Public NotInheritable Class GSTwoMeansSM
                 ' The arrays are rebuilt for each delta, so every table starts with all replicates
                 ' still running.
                 If _tailMode = 0 Then
-                    ReDim stopFlags(_gridRows)
-                    ReDim stopFlagsH(_gridRows)
-                    ReDim stopFlagsFE(_gridRows)
-                    ReDim stopFlagsFH(_gridRows)
+                    ReDim stopFlags(_simulationCount)
+                    ReDim stopFlagsH(_simulationCount)
+                    ReDim stopFlagsFE(_simulationCount)
+                    ReDim stopFlagsFH(_simulationCount)
                 End If
                 ReDim propE(GroupCount)
                 ReDim propH(GroupCount)
@@ -207,7 +207,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
                     If rowCount = 0 Or headerDone = 0 Then
                         headerDone = 1
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(look).Del(delReport).Delta, StringTable.ReadString(181898)), 0, Report)
-                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_gridRows, 0), 0, Report, 3)
+                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_simulationCount, 0), 0, Report, 3)
                         AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, Report, 3)
                         PlotFrameLayout.AddBindingRules(_looks(0), Report)
                         PlotFrameLayout.WriteDesignNotes(_tailMode, _looks(0), Report)
@@ -334,7 +334,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                             ' tested at every stage regardless of earlier
                                             ' crossings. A replicate can count at several stages,
                                             ' so the per-stage proportions can overlap.
-                                            For sim = 1 To _gridRows
+                                            For sim = 1 To _simulationCount
                                                 ' The offset stageRow - look is at least 1 here
                                                 ' because of the stageRow > look guard.
                                                 If zStats(delReport, stageRow - look, sim) > .BE.HiBndZ(stageRow) Then
@@ -348,7 +348,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                             ' holds the first-crossing proportion for each stage.
                                             ' Summing the rows gives the cumulative crossing rate
                                             ' up to that stage.
-                                            For sim = 1 To _gridRows
+                                            For sim = 1 To _simulationCount
                                                 If stopFlags(sim) = 0 Then
                                                     If zStats(delReport, stageRow - look, sim) > .BE.HiBndZ(stageRow) Then
                                                         countE += 1
@@ -360,22 +360,22 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                         ' The denominator is all replicates, not just those still
                                         ' running, which is what lets the sequential rows add up.
                                         ' For example, 10000 replicates with 250 first crossings
-                                        ' at this stage give 0.025. If _gridRows is 0, the loops
+                                        ' at this stage give 0.025. If _simulationCount is 0, the loops
                                         ' do not run and 0/0 yields NaN.
-                                        propE(stageRow) = countE / _gridRows
+                                        propE(stageRow) = countE / _simulationCount
                                     End If
                                 Else
                                     RowBuffer(4) = ListSamples.FormatNumberValue(TenToMissing(.BE.LoBndZ(stageRow)), _fillPattern)
                                     If stageRow > look Then
                                         countE = 0
                                         If _tailMode = 1 Then
-                                            For sim = 1 To _gridRows
+                                            For sim = 1 To _simulationCount
                                                 If zStats(delReport, stageRow - look, sim) < .BE.LoBndZ(stageRow) Then
                                                     countE += 1
                                                 End If
                                             Next
                                         Else
-                                            For sim = 1 To _gridRows
+                                            For sim = 1 To _simulationCount
                                                 If stopFlags(sim) = 0 Then
                                                     If zStats(delReport, stageRow - look, sim) < .BE.LoBndZ(stageRow) Then
                                                         countE += 1
@@ -384,7 +384,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                                 End If
                                             Next
                                         End If
-                                        propE(stageRow) = countE / _gridRows
+                                        propE(stageRow) = countE / _simulationCount
                                     End If
                                 End If
                             End With
@@ -404,7 +404,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                         countE = 0
                                         countH = 0
                                         If _tailMode = 1 Then
-                                            For sim = 1 To _gridRows
+                                            For sim = 1 To _simulationCount
                                                 If zStats(delReport, stageRow - look, sim) > .BE.HiBndZ(stageRow) Then
                                                     countE += 1
                                                 ElseIf zStats(delReport, stageRow - look, sim) < .BH.LoBndZ(stageRow) Then
@@ -417,7 +417,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                             ' A replicate can be counted once for efficacy and
                                             ' once for harm, even at different stages. In Case 5,
                                             ' 6 one array is shared instead.
-                                            For sim = 1 To _gridRows
+                                            For sim = 1 To _simulationCount
                                                 If stopFlags(sim) = 0 Then
                                                     If zStats(delReport, stageRow - look, sim) > .BE.HiBndZ(stageRow) Then
                                                         countE += 1
@@ -432,8 +432,8 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                                 End If
                                             Next
                                         End If
-                                        propE(stageRow) = countE / _gridRows
-                                        propH(stageRow) = countH / _gridRows
+                                        propE(stageRow) = countE / _simulationCount
+                                        propH(stageRow) = countH / _simulationCount
                                     End If
                                     RowBuffer(5) = FormatCell(stageRow, look, propE(stageRow), PropsFormat)
                                     RowBuffer(7) = FormatCell(stageRow, look, propH(stageRow), PropsFormat)
@@ -446,7 +446,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                         countE = 0
                                         countH = 0
                                         If _tailMode = 1 Then
-                                            For sim = 1 To _gridRows
+                                            For sim = 1 To _simulationCount
                                                 If zStats(delReport, stageRow - look, sim) < .BE.LoBndZ(stageRow) Then
                                                     countE += 1
                                                 ElseIf zStats(delReport, stageRow - look, sim) > .BH.HiBndZ(stageRow) Then
@@ -454,7 +454,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                                 End If
                                             Next
                                         Else
-                                            For sim = 1 To _gridRows
+                                            For sim = 1 To _simulationCount
                                                 If stopFlags(sim) = 0 Then
                                                     If zStats(delReport, stageRow - look, sim) < .BE.LoBndZ(stageRow) Then
                                                         countE += 1
@@ -469,8 +469,8 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                                 End If
                                             Next
                                         End If
-                                        propE(stageRow) = countE / _gridRows
-                                        propH(stageRow) = countH / _gridRows
+                                        propE(stageRow) = countE / _simulationCount
+                                        propH(stageRow) = countH / _simulationCount
                                     End If
                                     RowBuffer(5) = FormatCell(stageRow, look, propE(stageRow), PropsFormat)
                                     RowBuffer(7) = FormatCell(stageRow, look, propH(stageRow), PropsFormat)
@@ -488,7 +488,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                         countE = 0
                                         countFE = 0
                                         If _tailMode = 1 Then
-                                            For sim = 1 To _gridRows
+                                            For sim = 1 To _simulationCount
                                                 If zStats(delReport, stageRow - look, sim) > .BE.HiBndZ(stageRow) Then
                                                     countE += 1
                                                 ElseIf zStats(delReport, stageRow - look, sim) < .BFE.LoBndZ(stageRow) Then
@@ -496,7 +496,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                                 End If
                                             Next
                                         Else
-                                            For sim = 1 To _gridRows
+                                            For sim = 1 To _simulationCount
                                                 If stopFlags(sim) = 0 Then
                                                     If zStats(delReport, stageRow - look, sim) > .BE.HiBndZ(stageRow) Then
                                                         countE += 1
@@ -524,8 +524,8 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                                 End If
                                             Next
                                         End If
-                                        propE(stageRow) = countE / _gridRows
-                                        propFE(stageRow) = countFE / _gridRows
+                                        propE(stageRow) = countE / _simulationCount
+                                        propFE(stageRow) = countFE / _simulationCount
                                     End If
                                     RowBuffer(5) = FormatCell(stageRow, look, propE(stageRow), PropsFormat)
                                     RowBuffer(7) = FormatCell(stageRow, look, propFE(stageRow), PropsFormat)
@@ -536,7 +536,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                         countE = 0
                                         countFE = 0
                                         If _tailMode = 1 Then
-                                            For sim = 1 To _gridRows
+                                            For sim = 1 To _simulationCount
                                                 If zStats(delReport, stageRow - look, sim) < .BE.LoBndZ(stageRow) Then
                                                     countE += 1
                                                 ElseIf zStats(delReport, stageRow - look, sim) > .BFE.HiBndZ(stageRow) Then
@@ -544,7 +544,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                                 End If
                                             Next
                                         Else
-                                            For sim = 1 To _gridRows
+                                            For sim = 1 To _simulationCount
                                                 If stopFlags(sim) = 0 Then
                                                     If zStats(delReport, stageRow - look, sim) < .BE.LoBndZ(stageRow) Then
                                                         countE += 1
@@ -565,8 +565,8 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                                 End If
                                             Next
                                         End If
-                                        propE(stageRow) = countE / _gridRows
-                                        propFE(stageRow) = countFE / _gridRows
+                                        propE(stageRow) = countE / _simulationCount
+                                        propFE(stageRow) = countFE / _simulationCount
                                     End If
                                     RowBuffer(5) = FormatCell(stageRow, look, propE(stageRow), PropsFormat)
                                     RowBuffer(7) = FormatCell(stageRow, look, propFE(stageRow), PropsFormat)
@@ -597,7 +597,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                             ' efficacy-futility exclusive, and harm and
                                             ' harm-futility exclusive. A single replicate can
                                             ' still count once in each pair at the same stage.
-                                            For sim = 1 To _gridRows
+                                            For sim = 1 To _simulationCount
                                                 If zStats(delReport, stageRow - look, sim) > .BE.HiBndZ(stageRow) Then
                                                     countE += 1
                                                 ElseIf zStats(delReport, stageRow - look, sim) < .BFE.LoBndZ(stageRow) Then
@@ -610,7 +610,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                                 End If
                                             Next
                                         Else
-                                            For sim = 1 To _gridRows
+                                            For sim = 1 To _simulationCount
                                                 ' In sequential mode with four boundaries, one flag
                                                 ' array is shared and the checks run in a fixed
                                                 ' order: efficacy, then harm, then futility. A
@@ -673,10 +673,10 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                                 End If
                                             Next
                                         End If
-                                        propE(stageRow) = countE / _gridRows
-                                        propFE(stageRow) = countFE / _gridRows
-                                        propH(stageRow) = countH / _gridRows
-                                        propFH(stageRow) = countFH / _gridRows
+                                        propE(stageRow) = countE / _simulationCount
+                                        propFE(stageRow) = countFE / _simulationCount
+                                        propH(stageRow) = countH / _simulationCount
+                                        propFH(stageRow) = countFH / _simulationCount
                                     End If
                                     RowBuffer(5) = FormatCell(stageRow, look, propE(stageRow), PropsFormat)
                                     RowBuffer(7) = FormatCell(stageRow, look, propFE(stageRow), PropsFormat)
@@ -696,7 +696,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                         countH = 0
                                         countFH = 0
                                         If _tailMode = 1 Then
-                                            For sim = 1 To _gridRows
+                                            For sim = 1 To _simulationCount
                                                 If zStats(delReport, stageRow - look, sim) < .BE.LoBndZ(stageRow) Then
                                                     countE += 1
                                                 ElseIf zStats(delReport, stageRow - look, sim) > .BFE.HiBndZ(stageRow) Then
@@ -709,7 +709,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                                 End If
                                             Next
                                         Else
-                                            For sim = 1 To _gridRows
+                                            For sim = 1 To _simulationCount
                                                 If stopFlags(sim) = 0 Then
                                                     If zStats(delReport, stageRow - look, sim) < .BE.LoBndZ(stageRow) Then
                                                         countE += 1
@@ -758,10 +758,10 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                                 End If
                                             Next
                                         End If
-                                        propE(stageRow) = countE / _gridRows
-                                        propFE(stageRow) = countFE / _gridRows
-                                        propH(stageRow) = countH / _gridRows
-                                        propFH(stageRow) = countFH / _gridRows
+                                        propE(stageRow) = countE / _simulationCount
+                                        propFE(stageRow) = countFE / _simulationCount
+                                        propH(stageRow) = countH / _simulationCount
+                                        propFH(stageRow) = countFH / _simulationCount
                                     End If
                                     RowBuffer(5) = FormatCell(stageRow, look, propE(stageRow), PropsFormat)
                                     RowBuffer(7) = FormatCell(stageRow, look, propFE(stageRow), PropsFormat)
@@ -780,7 +780,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                         countE = 0
                                         countFE = 0
                                         If _tailMode = 1 Then
-                                            For sim = 1 To _gridRows
+                                            For sim = 1 To _simulationCount
                                                 If zStats(delReport, stageRow - look, sim) > .BE.HiBndZ(stageRow) Then
                                                     countE += 1
                                                 ElseIf zStats(delReport, stageRow - look, sim) < .BFE.LoBndZ(stageRow) Then
@@ -788,7 +788,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                                 End If
                                             Next
                                         Else
-                                            For sim = 1 To _gridRows
+                                            For sim = 1 To _simulationCount
                                                 If stopFlags(sim) = 0 Then
                                                     If zStats(delReport, stageRow - look, sim) > .BE.HiBndZ(stageRow) Then
                                                         countE += 1
@@ -810,8 +810,8 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                                 End If
                                             Next
                                         End If
-                                        propE(stageRow) = countE / _gridRows
-                                        propFE(stageRow) = countFE / _gridRows
+                                        propE(stageRow) = countE / _simulationCount
+                                        propFE(stageRow) = countFE / _simulationCount
                                     End If
                                     RowBuffer(5) = FormatCell(stageRow, look, propE(stageRow), PropsFormat)
                                     RowBuffer(7) = FormatCell(stageRow, look, propFE(stageRow), PropsFormat)
@@ -822,7 +822,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                         countE = 0
                                         countFE = 0
                                         If _tailMode = 1 Then
-                                            For sim = 1 To _gridRows
+                                            For sim = 1 To _simulationCount
                                                 If zStats(delReport, stageRow - look, sim) < .BE.LoBndZ(stageRow) Then
                                                     countE += 1
                                                 ElseIf zStats(delReport, stageRow - look, sim) > .BFE.HiBndZ(stageRow) Then
@@ -830,7 +830,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                                 End If
                                             Next
                                         Else
-                                            For sim = 1 To _gridRows
+                                            For sim = 1 To _simulationCount
                                                 If stopFlags(sim) = 0 Then
                                                     If zStats(delReport, stageRow - look, sim) < .BE.LoBndZ(stageRow) Then
                                                         countE += 1
@@ -849,8 +849,8 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                                 End If
                                             Next
                                         End If
-                                        propE(stageRow) = countE / _gridRows
-                                        propFE(stageRow) = countFE / _gridRows
+                                        propE(stageRow) = countE / _simulationCount
+                                        propFE(stageRow) = countFE / _simulationCount
                                     End If
                                     RowBuffer(5) = FormatCell(stageRow, look, propE(stageRow), PropsFormat)
                                     RowBuffer(7) = FormatCell(stageRow, look, propFE(stageRow), PropsFormat)
@@ -875,7 +875,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                         countH = 0
                                         countFH = 0
                                         If _tailMode = 1 Then
-                                            For sim = 1 To _gridRows
+                                            For sim = 1 To _simulationCount
                                                 If zStats(delReport, stageRow - look, sim) > .BE.HiBndZ(stageRow) Then
                                                     countE += 1
                                                 ElseIf zStats(delReport, stageRow - look, sim) < .BFE.LoBndZ(stageRow) Then
@@ -888,7 +888,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                                 End If
                                             Next
                                         Else
-                                            For sim = 1 To _gridRows
+                                            For sim = 1 To _simulationCount
                                                 If stopFlags(sim) = 0 Then
                                                     If zStats(delReport, stageRow - look, sim) > .BE.HiBndZ(stageRow) Then
                                                         countE += 1
@@ -937,10 +937,10 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                                 End If
                                             Next
                                         End If
-                                        propE(stageRow) = countE / _gridRows
-                                        propFE(stageRow) = countFE / _gridRows
-                                        propH(stageRow) = countH / _gridRows
-                                        propFH(stageRow) = countFH / _gridRows
+                                        propE(stageRow) = countE / _simulationCount
+                                        propFE(stageRow) = countFE / _simulationCount
+                                        propH(stageRow) = countH / _simulationCount
+                                        propFH(stageRow) = countFH / _simulationCount
                                     End If
                                     RowBuffer(5) = FormatCell(stageRow, look, propE(stageRow), PropsFormat)
                                     RowBuffer(7) = FormatCell(stageRow, look, propFE(stageRow), PropsFormat)
@@ -957,7 +957,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                         countH = 0
                                         countFH = 0
                                         If _tailMode = 1 Then
-                                            For sim = 1 To _gridRows
+                                            For sim = 1 To _simulationCount
                                                 If zStats(delReport, stageRow - look, sim) < .BE.LoBndZ(stageRow) Then
                                                     countE += 1
                                                 ElseIf zStats(delReport, stageRow - look, sim) > .BFE.HiBndZ(stageRow) Then
@@ -970,7 +970,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                                 End If
                                             Next
                                         Else
-                                            For sim = 1 To _gridRows
+                                            For sim = 1 To _simulationCount
                                                 If stopFlags(sim) = 0 Then
                                                     If zStats(delReport, stageRow - look, sim) < .BE.LoBndZ(stageRow) Then
                                                         countE += 1
@@ -1017,10 +1017,10 @@ Partial Public NotInheritable Class GSTwoMeansSM
                                                 End If
                                             Next
                                         End If
-                                        propE(stageRow) = countE / _gridRows
-                                        propFE(stageRow) = countFE / _gridRows
-                                        propH(stageRow) = countH / _gridRows
-                                        propFH(stageRow) = countFH / _gridRows
+                                        propE(stageRow) = countE / _simulationCount
+                                        propFE(stageRow) = countFE / _simulationCount
+                                        propH(stageRow) = countH / _simulationCount
+                                        propFH(stageRow) = countFH / _simulationCount
                                     End If
                                     RowBuffer(5) = FormatCell(stageRow, look, propE(stageRow), PropsFormat)
                                     RowBuffer(7) = FormatCell(stageRow, look, propFE(stageRow), PropsFormat)

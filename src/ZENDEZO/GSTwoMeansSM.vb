@@ -107,7 +107,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
     Private _groupCount As Integer
     Private _sideIndex As Integer
     Private _repeatIndex As Integer
-    Private _gridRows As Integer
+    Private _simulationCount As Integer
     Private _gridColumns As Integer
     Private _panelObjects() As Reporting.Reporting2.PanelObjType
     Private _selectedIndex As Integer

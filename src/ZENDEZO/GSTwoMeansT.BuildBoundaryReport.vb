@@ -4,7 +4,7 @@ Namespace ZENDEZO
     Partial Public NotInheritable Class GSTwoMeansT
 
         ''' <summary>
-        ''' Writes one boundary table per delta. Before the last look it first simulates _gridRows
+        ''' Writes one boundary table per delta. Before the last look it first simulates _simulationCount
         ''' replicate trials, built from the observed data plus normal draws. It stores each
         ''' replicate's t statistic at every remaining look, then counts boundary crossings look by
         ''' look. At the last look it writes only a short header block per delta. lineCount is reset
@@ -72,7 +72,7 @@ Namespace ZENDEZO
                 ' the current stage, and ss is the replicate. Index 0 in each dimension stays 0.
                 ' Entries for skipped deltas also stay 0, so the skip rules here and in the report
                 ' loop must match.
-                ReDim kll(_looks(0).NumDels, MaxStageIndex - stage, _gridRows)
+                ReDim kll(_looks(0).NumDels, MaxStageIndex - stage, _simulationCount)
 
                 For dd = 1 To _looks(0).NumDels
                     ' Delta 1 is skipped when DelDesignFlag is 0, and delta 2 when DelDataFlag is
@@ -84,10 +84,10 @@ Namespace ZENDEZO
                     If dd = 2 And _looks(0).DelDataFlag = 0 Then
                         Continue For
                     End If
-                    For ss = 1 To _gridRows
+                    For ss = 1 To _simulationCount
                         ' Writes a progress note to the panel every 1000 replicates.
                         If ss Mod 1000 = 0 Then
-                            StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, StringTable.ReadString(1124510) & ss.ToString() & StringTable.ReadString(49839) & _gridRows.ToString() & StringTable.ReadString(37224))
+                            StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, StringTable.ReadString(1124510) & ss.ToString() & StringTable.ReadString(49839) & _simulationCount.ToString() & StringTable.ReadString(37224))
                         End If
                         ' New arrays are built for each replicate. Positions 1..known1 hold the
                         ' observed data and the rest is simulated. known1 must not exceed size1,
@@ -259,10 +259,10 @@ Namespace ZENDEZO
                     ' its crossings on its own. Any code that reads s1 or s2 must stay behind the
                     ' _lowerLimit check, because the arrays remain Nothing in that mode.
                     If _lowerLimit = 0 Then
-                        ReDim s1(_gridRows)
-                        ReDim s2(_gridRows)
-                        ReDim sup(_gridRows)
-                        ReDim slo(_gridRows)
+                        ReDim s1(_simulationCount)
+                        ReDim s2(_simulationCount)
+                        ReDim sup(_simulationCount)
+                        ReDim slo(_simulationCount)
                     End If
                     ' These are allocated per delta so each table starts at zero. Indices run
                     ' 1..MaxStageIndex and slot 0 is not used.
@@ -280,7 +280,7 @@ Namespace ZENDEZO
                         If lineCount = 0 Or started = 0 Then
                             started = 1
                             AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(stage).Del(dd).Delta, StringTable.ReadString(181898)), 0, _report)
-                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_gridRows, "0"), 0, _report, 3)
+                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_simulationCount, "0"), 0, _report, 3)
                             AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, _report, 3)
                             PlotFrameLayout.AddBindingRules(_looks(0), _report)
                             PlotFrameLayout.WriteDesignNotes(_lowerLimit, _looks(0), _report)
@@ -385,7 +385,7 @@ Namespace ZENDEZO
                                         If look > stage Then
                                             effCount = 0
                                             If _lowerLimit = 1 Then
-                                                For k = 1 To _gridRows
+                                                For k = 1 To _simulationCount
                                                     ' The converted boundary depends only on look, not
                                                     ' on k, so it is the same for every replicate in
                                                     ' this loop.
@@ -394,7 +394,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next k
                                             Else
-                                                For k = 1 To _gridRows
+                                                For k = 1 To _simulationCount
                                                     If s1(k) = 0 Then
                                                         If kll(dd, look - stage, k) > ConvertZtoT(.BE.HiBndZ(look), .df(look)) Then
                                                             effCount = effCount + 1
@@ -403,26 +403,26 @@ Namespace ZENDEZO
                                                     End If
                                                 Next k
                                             End If
-                                            ' The count is divided by all _gridRows, not by the
+                                            ' The count is divided by all _simulationCount, not by the
                                             ' replicates still running, so under first-crossing
                                             ' counting the per-look values add up to a cumulative
                                             ' probability. With 10000 rows, 1200 first crossings
                                             ' at look 2 and 800 at look 3 give 0.12 and 0.08, a
                                             ' cumulative 0.20.
-                                            prob1(look) = effCount / _gridRows
+                                            prob1(look) = effCount / _simulationCount
                                         End If
                                     Else
                                         RowBuffer(4) = ListSamples.FormatNumberValue(ConvertZtoT(TenToMissing(.BE.LoBndZ(look)), .df(look)), _errorMessage)
                                         If look > stage Then
                                             effCount = 0
                                             If _lowerLimit = 1 Then
-                                                For k = 1 To _gridRows
+                                                For k = 1 To _simulationCount
                                                     If kll(dd, look - stage, k) < ConvertZtoT(.BE.LoBndZ(look), .df(look)) Then
                                                         effCount = effCount + 1
                                                     End If
                                                 Next k
                                             Else
-                                                For k = 1 To _gridRows
+                                                For k = 1 To _simulationCount
                                                     If s1(k) = 0 Then
                                                         If kll(dd, look - stage, k) < ConvertZtoT(.BE.LoBndZ(look), .df(look)) Then
                                                             effCount = effCount + 1
@@ -431,7 +431,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next k
                                             End If
-                                            prob1(look) = effCount / _gridRows
+                                            prob1(look) = effCount / _simulationCount
                                         End If
                                     End If
                                     RowBuffer(5) = FormatValue(look, stage, prob1(look), ValFormat)
@@ -454,7 +454,7 @@ Namespace ZENDEZO
                                             effCount = 0
                                             effCountH = 0
                                             If _lowerLimit = 1 Then
-                                                For k = 1 To _gridRows
+                                                For k = 1 To _simulationCount
                                                     If kll(dd, look - stage, k) > ConvertZtoT(.BE.HiBndZ(look), .df(look)) Then
                                                         effCount = effCount + 1
                                                     ElseIf kll(dd, look - stage, k) < ConvertZtoT(.BH.LoBndZ(look), .df(look)) Then
@@ -462,7 +462,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next k
                                             Else
-                                                For k = 1 To _gridRows
+                                                For k = 1 To _simulationCount
                                                     If s1(k) = 0 Then
                                                         If kll(dd, look - stage, k) > ConvertZtoT(.BE.HiBndZ(look), .df(look)) Then
                                                             effCount = effCount + 1
@@ -477,8 +477,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next k
                                             End If
-                                            prob1(look) = effCount / _gridRows
-                                            prob2(look) = effCountH / _gridRows
+                                            prob1(look) = effCount / _simulationCount
+                                            prob2(look) = effCountH / _simulationCount
                                         End If
                                         RowBuffer(5) = FormatValue(look, stage, prob1(look), ValFormat)
                                         RowBuffer(7) = FormatValue(look, stage, prob2(look), ValFormat)
@@ -492,7 +492,7 @@ Namespace ZENDEZO
                                             effCount = 0
                                             effCountH = 0
                                             If _lowerLimit = 1 Then
-                                                For k = 1 To _gridRows
+                                                For k = 1 To _simulationCount
                                                     If kll(dd, look - stage, k) < ConvertZtoT(.BE.LoBndZ(look), .df(look)) Then
                                                         effCount = effCount + 1
                                                     ElseIf kll(dd, look - stage, k) > ConvertZtoT(.BH.HiBndZ(look), .df(look)) Then
@@ -500,7 +500,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next k
                                             Else
-                                                For k = 1 To _gridRows
+                                                For k = 1 To _simulationCount
                                                     If s1(k) = 0 Then
                                                         If kll(dd, look - stage, k) < ConvertZtoT(.BE.LoBndZ(look), .df(look)) Then
                                                             effCount = effCount + 1
@@ -515,8 +515,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next k
                                             End If
-                                            prob1(look) = effCount / _gridRows
-                                            prob2(look) = effCountH / _gridRows
+                                            prob1(look) = effCount / _simulationCount
+                                            prob2(look) = effCountH / _simulationCount
                                         End If
                                         RowBuffer(5) = FormatValue(look, stage, prob1(look), ValFormat)
                                         RowBuffer(7) = FormatValue(look, stage, prob2(look), ValFormat)
@@ -533,7 +533,7 @@ Namespace ZENDEZO
                                             effCount = 0
                                             futCount = 0
                                             If _lowerLimit = 1 Then
-                                                For k = 1 To _gridRows
+                                                For k = 1 To _simulationCount
                                                     If kll(dd, look - stage, k) > ConvertZtoT(.BE.HiBndZ(look), .df(look)) Then
                                                         effCount = effCount + 1
                                                     ElseIf kll(dd, look - stage, k) < ConvertZtoT(.BFE.LoBndZ(look), .df(look)) Then
@@ -541,7 +541,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next k
                                             Else
-                                                For k = 1 To _gridRows
+                                                For k = 1 To _simulationCount
                                                     If s1(k) = 0 Then
                                                         If kll(dd, look - stage, k) > ConvertZtoT(.BE.HiBndZ(look), .df(look)) Then
                                                             effCount = effCount + 1
@@ -568,8 +568,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next k
                                             End If
-                                            prob1(look) = effCount / _gridRows
-                                            prob3(look) = futCount / _gridRows
+                                            prob1(look) = effCount / _simulationCount
+                                            prob3(look) = futCount / _simulationCount
                                         End If
                                         RowBuffer(5) = FormatValue(look, stage, prob1(look), ValFormat)
                                         RowBuffer(7) = FormatValue(look, stage, prob3(look), ValFormat)
@@ -582,7 +582,7 @@ Namespace ZENDEZO
                                             effCount = 0
                                             futCount = 0
                                             If _lowerLimit = 1 Then
-                                                For k = 1 To _gridRows
+                                                For k = 1 To _simulationCount
                                                     If kll(dd, look - stage, k) < ConvertZtoT(.BE.LoBndZ(look), .df(look)) Then
                                                         effCount = effCount + 1
                                                     ElseIf kll(dd, look - stage, k) > ConvertZtoT(.BFE.HiBndZ(look), .df(look)) Then
@@ -590,7 +590,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next k
                                             Else
-                                                For k = 1 To _gridRows
+                                                For k = 1 To _simulationCount
                                                     If s1(k) = 0 Then
                                                         If kll(dd, look - stage, k) < ConvertZtoT(.BE.LoBndZ(look), .df(look)) Then
                                                             effCount = effCount + 1
@@ -609,8 +609,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next k
                                             End If
-                                            prob1(look) = effCount / _gridRows
-                                            prob3(look) = futCount / _gridRows
+                                            prob1(look) = effCount / _simulationCount
+                                            prob3(look) = futCount / _simulationCount
                                         End If
                                         RowBuffer(5) = FormatValue(look, stage, prob1(look), ValFormat)
                                         RowBuffer(7) = FormatValue(look, stage, prob3(look), ValFormat)
@@ -638,7 +638,7 @@ Namespace ZENDEZO
                                             ' BH at the same look. Within one side, efficacy wins
                                             ' over futility through the ElseIf.
                                             If _lowerLimit = 1 Then
-                                                For k = 1 To _gridRows
+                                                For k = 1 To _simulationCount
                                                     If kll(dd, look - stage, k) > ConvertZtoT(.BE.HiBndZ(look), .df(look)) Then
                                                         effCount = effCount + 1
                                                     ElseIf kll(dd, look - stage, k) < ConvertZtoT(.BFE.LoBndZ(look), .df(look)) Then
@@ -656,7 +656,7 @@ Namespace ZENDEZO
                                                 ' BH, then futility. A replicate that crosses two of
                                                 ' them at one look is credited only to the earlier
                                                 ' check.
-                                                For k = 1 To _gridRows
+                                                For k = 1 To _simulationCount
                                                     If s1(k) = 0 Then
                                                         If kll(dd, look - stage, k) > ConvertZtoT(.BE.HiBndZ(look), .df(look)) Then
                                                             effCount = effCount + 1
@@ -712,10 +712,10 @@ Namespace ZENDEZO
                                                     End If
                                                 Next k
                                             End If
-                                            prob1(look) = effCount / _gridRows
-                                            prob3(look) = futCount / _gridRows
-                                            prob2(look) = effCountH / _gridRows
-                                            prob4(look) = futCountH / _gridRows
+                                            prob1(look) = effCount / _simulationCount
+                                            prob3(look) = futCount / _simulationCount
+                                            prob2(look) = effCountH / _simulationCount
+                                            prob4(look) = futCountH / _simulationCount
                                         End If
                                         RowBuffer(5) = FormatValue(look, stage, prob1(look), ValFormat)
                                         RowBuffer(7) = FormatValue(look, stage, prob3(look), ValFormat)
@@ -732,7 +732,7 @@ Namespace ZENDEZO
                                             effCountH = 0
                                             futCountH = 0
                                             If _lowerLimit = 1 Then
-                                                For k = 1 To _gridRows
+                                                For k = 1 To _simulationCount
                                                     If kll(dd, look - stage, k) < ConvertZtoT(.BE.LoBndZ(look), .df(look)) Then
                                                         effCount = effCount + 1
                                                     ElseIf kll(dd, look - stage, k) > ConvertZtoT(.BFE.HiBndZ(look), .df(look)) Then
@@ -748,7 +748,7 @@ Namespace ZENDEZO
                                                 ' This mirrors the upper-sided block: efficacy is
                                                 ' below BE's low bound, BH is above its high bound,
                                                 ' and the futility bounds swap sides.
-                                                For k = 1 To _gridRows
+                                                For k = 1 To _simulationCount
                                                     If s1(k) = 0 Then
                                                         If kll(dd, look - stage, k) < ConvertZtoT(.BE.LoBndZ(look), .df(look)) Then
                                                             effCount = effCount + 1
@@ -798,10 +798,10 @@ Namespace ZENDEZO
                                                     End If
                                                 Next k
                                             End If
-                                            prob1(look) = effCount / _gridRows
-                                            prob3(look) = futCount / _gridRows
-                                            prob2(look) = effCountH / _gridRows
-                                            prob4(look) = futCountH / _gridRows
+                                            prob1(look) = effCount / _simulationCount
+                                            prob3(look) = futCount / _simulationCount
+                                            prob2(look) = effCountH / _simulationCount
+                                            prob4(look) = futCountH / _simulationCount
                                         End If
                                         RowBuffer(5) = FormatValue(look, stage, prob1(look), ValFormat)
                                         RowBuffer(7) = FormatValue(look, stage, prob3(look), ValFormat)

@@ -97,10 +97,10 @@ Partial Public NotInheritable Class GSTwoMeansT
             HasCurveOutput = CInt(_panelObjects(312).V(0))
         End If
 
-        _gridRows = CInt(_panelObjects(320).V(0))
+        _simulationCount = CInt(_panelObjects(320).V(0))
         ' Any count below 2, including zero and negative values, falls back to 1000 rows.
-        If _gridRows < 2 Then
-            _gridRows = 1000
+        If _simulationCount < 2 Then
+            _simulationCount = 1000
         End If
 
         _lowerLimit = CInt(_panelObjects(321).V(0))

@@ -101,7 +101,7 @@ Partial Public NotInheritable Class GSTwoMeansT
     Private _fontSize As Integer
     Private _marginLeft As Integer
     Private _maxRow As Integer
-    Private _gridRows As Integer
+    Private _simulationCount As Integer
     Private _gridColumns As Integer
     Private _panelObjects As Reporting.Reporting2.PanelObjType()
     Private RowBuffer As Object()

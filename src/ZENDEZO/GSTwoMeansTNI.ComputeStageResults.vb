@@ -3,7 +3,7 @@ Imports Reporting
 Namespace ZENDEZO
     Partial Public NotInheritable Class GSTwoMeansTNI
         ''' <summary>
-        ''' For an interim look LookNum, simulates Width continuations of the trial for each enabled
+        ''' For an interim look LookNum, simulates SimulationCount continuations of the trial for each enabled
         ''' effect size. It records the t-statistic at every remaining look, counts boundary
         ''' crossings, and writes one report table per effect size. curr is reset to 0 for each
         ''' effect size and counts the rows written.
@@ -67,7 +67,7 @@ Namespace ZENDEZO
                 ' replicate. Offset k stands for look LookNum + k and is read back later as
                 ' LookPnt - LookNum. Example: LookNum = 2 and StageCount = 5 give k = 1..3 for
                 ' looks 3, 4 and 5.
-                ReDim TStatBE(_looks(0).NumDels, StageCount - LookNum, Width)
+                ReDim TStatBE(_looks(0).NumDels, StageCount - LookNum, SimulationCount)
                 For j = 1 To _looks(0).NumDels
 
                     ' j = 1 is the design effect and j = 2 the data-based effect. Each is skipped
@@ -76,12 +76,12 @@ Namespace ZENDEZO
                     If j = 1 And _looks(0).DelDesignFlag = 0 Then Continue For
                     If j = 2 And _looks(0).DelDataFlag = 0 Then Continue For
 
-                    For NRep = 1 To Width
+                    For NRep = 1 To SimulationCount
 
-                        ' Progress note every 1000 replicates; Width = 5000 writes five notes.
+                        ' Progress note every 1000 replicates; SimulationCount = 5000 writes five notes.
                         If NRep Mod 1000 = 0 Then
                             With _outputPanel
-                                StyleMapper.AppendLine(.RichTextBox_Notes, StringTable.ReadString(1124510) & NRep.ToString() & StringTable.ReadString(49839) & Width.ToString() & StringTable.ReadString(37224))
+                                StyleMapper.AppendLine(.RichTextBox_Notes, StringTable.ReadString(1124510) & NRep.ToString() & StringTable.ReadString(49839) & SimulationCount.ToString() & StringTable.ReadString(37224))
                             End With
                         End If
 
@@ -275,7 +275,7 @@ Namespace ZENDEZO
                     ' The stop marks are reallocated for each effect size, so stops recorded under
                     ' the design effect never carry over into the data-based effect table.
                     If Count = 0 Then
-                        ReDim SmplLabel(Width), SmplLabel2(Width), Ones(Width), Twos(Width)
+                        ReDim SmplLabel(SimulationCount), SmplLabel2(SimulationCount), Ones(SimulationCount), Twos(SimulationCount)
                     End If
                     ' Probabilities are reset for each effect size. Entries for looks up to
                     ' LookNum stay 0 and are passed to FormatBoundary together with LookPnt and
@@ -292,7 +292,7 @@ Namespace ZENDEZO
                             AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(LookNum).Del(j).Delta, StringTable.ReadString(181898)), 0, _heType)
                             ' Shows the replicate count that every probability in this table is
                             ' divided by.
-                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(Width, "0"), 0, _heType, 3)
+                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(SimulationCount, "0"), 0, _heType, 3)
                             AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, _heType, 3)
                             PlotFrameLayout.AddBindingRules(_looks(0), _heType)
                             PlotFrameLayout.WriteDesignNotes(Count, _looks(0), _heType)
@@ -424,19 +424,19 @@ Namespace ZENDEZO
                                             ' several looks. With any other Count, a replicate is
                                             ' counted only at the first look where it crosses;
                                             ' SmplLabel then marks it as stopped and it is skipped
-                                            ' at every later look. Example with Width = 1000: 200
+                                            ' at every later look. Example with SimulationCount = 1000: 200
                                             ' replicates cross at look 2 and 150 of them are still
                                             ' past the boundary at look 3. With Count = 1, look 3
                                             ' counts those 150 again; otherwise it counts none of
                                             ' them.
                                             If Count = 1 Then
-                                                For Rep = 1 To Width
+                                                For Rep = 1 To SimulationCount
                                                     If TStatBE(j, LookPnt - LookNum, Rep) > ConvertZtoT(.BE.HiBndZ(LookPnt), .df(LookPnt)) Then
                                                         nBE += 1
                                                     End If
                                                 Next Rep
                                             Else
-                                                For Rep = 1 To Width
+                                                For Rep = 1 To SimulationCount
                                                     If SmplLabel(Rep) = 0 Then
                                                         If TStatBE(j, LookPnt - LookNum, Rep) > ConvertZtoT(.BE.HiBndZ(LookPnt), .df(LookPnt)) Then
                                                             nBE += 1
@@ -445,24 +445,24 @@ Namespace ZENDEZO
                                                     End If
                                                 Next Rep
                                             End If
-                                            ' The count is divided by Width, which includes
+                                            ' The count is divided by SimulationCount, which includes
                                             ' replicates that stopped earlier. The result is
                                             ' therefore an unconditional probability of crossing
                                             ' at this look, not one conditional on reaching it.
-                                            ProbBE(LookPnt) = nBE / Width
+                                            ProbBE(LookPnt) = nBE / SimulationCount
                                         End If
                                     Else
                                         _rowValues(4) = ListSamples.FormatNumberValue(ConvertZtoT(TenToMissing(.BE.LoBndZ(LookPnt)), .df(LookPnt)), ErrorMessage)
                                         If LookPnt > LookNum Then
                                             nBE = 0
                                             If Count = 1 Then
-                                                For Rep = 1 To Width
+                                                For Rep = 1 To SimulationCount
                                                     If TStatBE(j, LookPnt - LookNum, Rep) < ConvertZtoT(.BE.LoBndZ(LookPnt), .df(LookPnt)) Then
                                                         nBE += 1
                                                     End If
                                                 Next Rep
                                             Else
-                                                For Rep = 1 To Width
+                                                For Rep = 1 To SimulationCount
                                                     If SmplLabel(Rep) = 0 Then
                                                         If TStatBE(j, LookPnt - LookNum, Rep) < ConvertZtoT(.BE.LoBndZ(LookPnt), .df(LookPnt)) Then
                                                             nBE += 1
@@ -471,7 +471,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next Rep
                                             End If
-                                            ProbBE(LookPnt) = nBE / Width
+                                            ProbBE(LookPnt) = nBE / SimulationCount
                                         End If
                                     End If
                                 End With
@@ -490,7 +490,7 @@ Namespace ZENDEZO
                                             nBE = 0
                                             nBH = 0
                                             If Count = 1 Then
-                                                For Rep = 1 To Width
+                                                For Rep = 1 To SimulationCount
                                                     ' Because of the ElseIf, a replicate counts toward
                                                     ' at most one of the two boundaries at a given look,
                                                     ' and the efficacy boundary wins the tie.
@@ -501,7 +501,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next Rep
                                             Else
-                                                For Rep = 1 To Width
+                                                For Rep = 1 To SimulationCount
                                                     ' Designs 2 and 3 keep separate stop marks for
                                                     ' efficacy (SmplLabel) and BH (SmplLabel2). A
                                                     ' replicate stopped on one boundary can therefore
@@ -521,8 +521,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next Rep
                                             End If
-                                            ProbBE(LookPnt) = nBE / Width
-                                            ProbBH(LookPnt) = nBH / Width
+                                            ProbBE(LookPnt) = nBE / SimulationCount
+                                            ProbBH(LookPnt) = nBH / SimulationCount
                                         End If
                                         ' The probability cells are formatted inside each
                                         ' direction branch, so both branches fill slots 5 and 7
@@ -536,7 +536,7 @@ Namespace ZENDEZO
                                             nBE = 0
                                             nBH = 0
                                             If Count = 1 Then
-                                                For Rep = 1 To Width
+                                                For Rep = 1 To SimulationCount
                                                     If TStatBE(j, LookPnt - LookNum, Rep) < ConvertZtoT(.BE.LoBndZ(LookPnt), .df(LookPnt)) Then
                                                         nBE += 1
                                                     ElseIf TStatBE(j, LookPnt - LookNum, Rep) > ConvertZtoT(.BH.HiBndZ(LookPnt), .df(LookPnt)) Then
@@ -544,7 +544,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next Rep
                                             Else
-                                                For Rep = 1 To Width
+                                                For Rep = 1 To SimulationCount
                                                     If SmplLabel(Rep) = 0 Then
                                                         If TStatBE(j, LookPnt - LookNum, Rep) < ConvertZtoT(.BE.LoBndZ(LookPnt), .df(LookPnt)) Then
                                                             nBE += 1
@@ -559,8 +559,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next Rep
                                             End If
-                                            ProbBE(LookPnt) = nBE / Width
-                                            ProbBH(LookPnt) = nBH / Width
+                                            ProbBE(LookPnt) = nBE / SimulationCount
+                                            ProbBH(LookPnt) = nBH / SimulationCount
                                         End If
                                         _rowValues(5) = FormatBoundary(LookPnt, LookNum, ProbBE(LookPnt), _propsFormat)
                                         _rowValues(7) = FormatBoundary(LookPnt, LookNum, ProbBH(LookPnt), _propsFormat)
@@ -579,7 +579,7 @@ Namespace ZENDEZO
                                             nBE = 0
                                             nBFE = 0
                                             If Count = 1 Then
-                                                For Rep = 1 To Width
+                                                For Rep = 1 To SimulationCount
                                                     If TStatBE(j, LookPnt - LookNum, Rep) > ConvertZtoT(.BE.HiBndZ(LookPnt), .df(LookPnt)) Then
                                                         nBE += 1
                                                     ElseIf TStatBE(j, LookPnt - LookNum, Rep) < ConvertZtoT(.BFE.LoBndZ(LookPnt), .df(LookPnt)) Then
@@ -587,7 +587,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next Rep
                                             Else
-                                                For Rep = 1 To Width
+                                                For Rep = 1 To SimulationCount
                                                     If SmplLabel(Rep) = 0 Then
                                                         If TStatBE(j, LookPnt - LookNum, Rep) > ConvertZtoT(.BE.HiBndZ(LookPnt), .df(LookPnt)) Then
                                                             nBE += 1
@@ -614,8 +614,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next Rep
                                             End If
-                                            ProbBE(LookPnt) = nBE / Width
-                                            ProbBFE(LookPnt) = nBFE / Width
+                                            ProbBE(LookPnt) = nBE / SimulationCount
+                                            ProbBFE(LookPnt) = nBFE / SimulationCount
                                         End If
                                         _rowValues(5) = FormatBoundary(LookPnt, LookNum, ProbBE(LookPnt), _propsFormat)
                                         _rowValues(7) = FormatBoundary(LookPnt, LookNum, ProbBFE(LookPnt), _propsFormat)
@@ -626,7 +626,7 @@ Namespace ZENDEZO
                                             nBE = 0
                                             nBFE = 0
                                             If Count = 1 Then
-                                                For Rep = 1 To Width
+                                                For Rep = 1 To SimulationCount
                                                     If TStatBE(j, LookPnt - LookNum, Rep) < ConvertZtoT(.BE.LoBndZ(LookPnt), .df(LookPnt)) Then
                                                         nBE += 1
                                                     ElseIf TStatBE(j, LookPnt - LookNum, Rep) > ConvertZtoT(.BFE.HiBndZ(LookPnt), .df(LookPnt)) Then
@@ -634,7 +634,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next Rep
                                             Else
-                                                For Rep = 1 To Width
+                                                For Rep = 1 To SimulationCount
                                                     If SmplLabel(Rep) = 0 Then
                                                         If TStatBE(j, LookPnt - LookNum, Rep) < ConvertZtoT(.BE.LoBndZ(LookPnt), .df(LookPnt)) Then
                                                             nBE += 1
@@ -653,8 +653,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next Rep
                                             End If
-                                            ProbBE(LookPnt) = nBE / Width
-                                            ProbBFE(LookPnt) = nBFE / Width
+                                            ProbBE(LookPnt) = nBE / SimulationCount
+                                            ProbBFE(LookPnt) = nBFE / SimulationCount
                                         End If
                                         _rowValues(5) = FormatBoundary(LookPnt, LookNum, ProbBE(LookPnt), _propsFormat)
                                         _rowValues(7) = FormatBoundary(LookPnt, LookNum, ProbBFE(LookPnt), _propsFormat)
@@ -680,7 +680,7 @@ Namespace ZENDEZO
                                             ' also to one of BH/BFH at the same look. Within a
                                             ' chain, the efficacy side is tested first.
                                             If Count = 1 Then
-                                                For Rep = 1 To Width
+                                                For Rep = 1 To SimulationCount
                                                     If TStatBE(j, LookPnt - LookNum, Rep) > ConvertZtoT(.BE.HiBndZ(LookPnt), .df(LookPnt)) Then
                                                         nBE += 1
                                                     ElseIf TStatBE(j, LookPnt - LookNum, Rep) < ConvertZtoT(.BFE.LoBndZ(LookPnt), .df(LookPnt)) Then
@@ -693,7 +693,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next Rep
                                             Else
-                                                For Rep = 1 To Width
+                                                For Rep = 1 To SimulationCount
                                                     If SmplLabel(Rep) = 0 Then
                                                         If TStatBE(j, LookPnt - LookNum, Rep) > ConvertZtoT(.BE.HiBndZ(LookPnt), .df(LookPnt)) Then
                                                             nBE += 1
@@ -765,13 +765,13 @@ Namespace ZENDEZO
                                                     End If
                                                 Next Rep
                                             End If
-                                            ' All four probabilities share the denominator Width.
+                                            ' All four probabilities share the denominator SimulationCount.
                                             ' Because the futility counts can overlap, BFE and BFH
                                             ' need not add up with BE and BH to the stop fraction.
-                                            ProbBE(LookPnt) = nBE / Width
-                                            ProbBFE(LookPnt) = nBFE / Width
-                                            ProbBH(LookPnt) = nBH / Width
-                                            ProbBFH(LookPnt) = nBFH / Width
+                                            ProbBE(LookPnt) = nBE / SimulationCount
+                                            ProbBFE(LookPnt) = nBFE / SimulationCount
+                                            ProbBH(LookPnt) = nBH / SimulationCount
+                                            ProbBFH(LookPnt) = nBFH / SimulationCount
                                         End If
                                         _rowValues(5) = FormatBoundary(LookPnt, LookNum, ProbBE(LookPnt), _propsFormat)
                                         _rowValues(7) = FormatBoundary(LookPnt, LookNum, ProbBFE(LookPnt), _propsFormat)
@@ -788,7 +788,7 @@ Namespace ZENDEZO
                                             nBH = 0
                                             nBFH = 0
                                             If Count = 1 Then
-                                                For Rep = 1 To Width
+                                                For Rep = 1 To SimulationCount
                                                     If TStatBE(j, LookPnt - LookNum, Rep) < ConvertZtoT(.BE.LoBndZ(LookPnt), .df(LookPnt)) Then
                                                         nBE += 1
                                                     ElseIf TStatBE(j, LookPnt - LookNum, Rep) > ConvertZtoT(.BFE.HiBndZ(LookPnt), .df(LookPnt)) Then
@@ -801,7 +801,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next Rep
                                             Else
-                                                For Rep = 1 To Width
+                                                For Rep = 1 To SimulationCount
                                                     If SmplLabel(Rep) = 0 Then
                                                         If TStatBE(j, LookPnt - LookNum, Rep) < ConvertZtoT(.BE.LoBndZ(LookPnt), .df(LookPnt)) Then
                                                             nBE += 1
@@ -851,10 +851,10 @@ Namespace ZENDEZO
                                                     End If
                                                 Next Rep
                                             End If
-                                            ProbBE(LookPnt) = nBE / Width
-                                            ProbBFE(LookPnt) = nBFE / Width
-                                            ProbBH(LookPnt) = nBH / Width
-                                            ProbBFH(LookPnt) = nBFH / Width
+                                            ProbBE(LookPnt) = nBE / SimulationCount
+                                            ProbBFE(LookPnt) = nBFE / SimulationCount
+                                            ProbBH(LookPnt) = nBH / SimulationCount
+                                            ProbBFH(LookPnt) = nBFH / SimulationCount
                                         End If
                                         _rowValues(5) = FormatBoundary(LookPnt, LookNum, ProbBE(LookPnt), _propsFormat)
                                         _rowValues(7) = FormatBoundary(LookPnt, LookNum, ProbBFE(LookPnt), _propsFormat)
@@ -875,7 +875,7 @@ Namespace ZENDEZO
                                             nBE = 0
                                             nBFE = 0
                                             If Count = 1 Then
-                                                For Rep = 1 To Width
+                                                For Rep = 1 To SimulationCount
                                                     If TStatBE(j, LookPnt - LookNum, Rep) > ConvertZtoT(.BE.HiBndZ(LookPnt), .df(LookPnt)) Then
                                                         nBE += 1
                                                     ElseIf TStatBE(j, LookPnt - LookNum, Rep) < ConvertZtoT(.BFE.LoBndZ(LookPnt), .df(LookPnt)) Then
@@ -883,7 +883,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next Rep
                                             Else
-                                                For Rep = 1 To Width
+                                                For Rep = 1 To SimulationCount
                                                     If SmplLabel(Rep) = 0 Then
                                                         If TStatBE(j, LookPnt - LookNum, Rep) > ConvertZtoT(.BE.HiBndZ(LookPnt), .df(LookPnt)) Then
                                                             nBE += 1
@@ -902,8 +902,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next Rep
                                             End If
-                                            ProbBE(LookPnt) = nBE / Width
-                                            ProbBFE(LookPnt) = nBFE / Width
+                                            ProbBE(LookPnt) = nBE / SimulationCount
+                                            ProbBFE(LookPnt) = nBFE / SimulationCount
                                         End If
                                         _rowValues(5) = FormatBoundary(LookPnt, LookNum, ProbBE(LookPnt), _propsFormat)
                                         _rowValues(7) = FormatBoundary(LookPnt, LookNum, ProbBFE(LookPnt), _propsFormat)
@@ -914,7 +914,7 @@ Namespace ZENDEZO
                                             nBE = 0
                                             nBFE = 0
                                             If Count = 1 Then
-                                                For Rep = 1 To Width
+                                                For Rep = 1 To SimulationCount
                                                     If TStatBE(j, LookPnt - LookNum, Rep) < ConvertZtoT(.BE.LoBndZ(LookPnt), .df(LookPnt)) Then
                                                         nBE += 1
                                                     ElseIf TStatBE(j, LookPnt - LookNum, Rep) > ConvertZtoT(.BFE.HiBndZ(LookPnt), .df(LookPnt)) Then
@@ -922,7 +922,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next Rep
                                             Else
-                                                For Rep = 1 To Width
+                                                For Rep = 1 To SimulationCount
                                                     If SmplLabel(Rep) = 0 Then
                                                         If TStatBE(j, LookPnt - LookNum, Rep) < ConvertZtoT(.BE.LoBndZ(LookPnt), .df(LookPnt)) Then
                                                             nBE += 1
@@ -941,8 +941,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next Rep
                                             End If
-                                            ProbBE(LookPnt) = nBE / Width
-                                            ProbBFE(LookPnt) = nBFE / Width
+                                            ProbBE(LookPnt) = nBE / SimulationCount
+                                            ProbBFE(LookPnt) = nBFE / SimulationCount
                                         End If
                                         _rowValues(5) = FormatBoundary(LookPnt, LookNum, ProbBE(LookPnt), _propsFormat)
                                         _rowValues(7) = FormatBoundary(LookPnt, LookNum, ProbBFE(LookPnt), _propsFormat)
@@ -964,7 +964,7 @@ Namespace ZENDEZO
                                             nBH = 0
                                             nBFH = 0
                                             If Count = 1 Then
-                                                For Rep = 1 To Width
+                                                For Rep = 1 To SimulationCount
                                                     If TStatBE(j, LookPnt - LookNum, Rep) > ConvertZtoT(.BE.HiBndZ(LookPnt), .df(LookPnt)) Then
                                                         nBE += 1
                                                     ElseIf TStatBE(j, LookPnt - LookNum, Rep) < ConvertZtoT(.BFE.LoBndZ(LookPnt), .df(LookPnt)) Then
@@ -977,7 +977,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next Rep
                                             Else
-                                                For Rep = 1 To Width
+                                                For Rep = 1 To SimulationCount
                                                     If SmplLabel(Rep) = 0 Then
                                                         If TStatBE(j, LookPnt - LookNum, Rep) > ConvertZtoT(.BE.HiBndZ(LookPnt), .df(LookPnt)) Then
                                                             nBE += 1
@@ -1024,10 +1024,10 @@ Namespace ZENDEZO
                                                     End If
                                                 Next Rep
                                             End If
-                                            ProbBE(LookPnt) = nBE / Width
-                                            ProbBFE(LookPnt) = nBFE / Width
-                                            ProbBH(LookPnt) = nBH / Width
-                                            ProbBFH(LookPnt) = nBFH / Width
+                                            ProbBE(LookPnt) = nBE / SimulationCount
+                                            ProbBFE(LookPnt) = nBFE / SimulationCount
+                                            ProbBH(LookPnt) = nBH / SimulationCount
+                                            ProbBFH(LookPnt) = nBFH / SimulationCount
                                         End If
                                         _rowValues(5) = FormatBoundary(LookPnt, LookNum, ProbBE(LookPnt), _propsFormat)
                                         _rowValues(7) = FormatBoundary(LookPnt, LookNum, ProbBFE(LookPnt), _propsFormat)
@@ -1044,7 +1044,7 @@ Namespace ZENDEZO
                                             nBH = 0
                                             nBFH = 0
                                             If Count = 1 Then
-                                                For Rep = 1 To Width
+                                                For Rep = 1 To SimulationCount
                                                     If TStatBE(j, LookPnt - LookNum, Rep) < ConvertZtoT(.BE.LoBndZ(LookPnt), .df(LookPnt)) Then
                                                         nBE += 1
                                                     ElseIf TStatBE(j, LookPnt - LookNum, Rep) > ConvertZtoT(.BFE.HiBndZ(LookPnt), .df(LookPnt)) Then
@@ -1057,7 +1057,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next Rep
                                             Else
-                                                For Rep = 1 To Width
+                                                For Rep = 1 To SimulationCount
                                                     If SmplLabel(Rep) = 0 Then
                                                         If TStatBE(j, LookPnt - LookNum, Rep) < ConvertZtoT(.BE.LoBndZ(LookPnt), .df(LookPnt)) Then
                                                             nBE += 1
@@ -1104,10 +1104,10 @@ Namespace ZENDEZO
                                                     End If
                                                 Next Rep
                                             End If
-                                            ProbBE(LookPnt) = nBE / Width
-                                            ProbBFE(LookPnt) = nBFE / Width
-                                            ProbBH(LookPnt) = nBH / Width
-                                            ProbBFH(LookPnt) = nBFH / Width
+                                            ProbBE(LookPnt) = nBE / SimulationCount
+                                            ProbBFE(LookPnt) = nBFE / SimulationCount
+                                            ProbBH(LookPnt) = nBH / SimulationCount
+                                            ProbBFH(LookPnt) = nBFH / SimulationCount
                                         End If
                                         _rowValues(5) = FormatBoundary(LookPnt, LookNum, ProbBE(LookPnt), _propsFormat)
                                         _rowValues(7) = FormatBoundary(LookPnt, LookNum, ProbBFE(LookPnt), _propsFormat)
@@ -1148,7 +1148,7 @@ Namespace ZENDEZO
                         Else
                             AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(LookNum).Del(j).Delta, StringTable.ReadString(181898)), 0, _heType)
                         End If
-                        ' The replicate field shows fixed text instead of Width, since nothing was
+                        ' The replicate field shows fixed text instead of SimulationCount, since nothing was
                         ' simulated here.
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, StringTable.ReadString(167297), 0, _heType, 3)
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1118624), 0, _looks(0).AltHypoStr, 0, _heType, 3)

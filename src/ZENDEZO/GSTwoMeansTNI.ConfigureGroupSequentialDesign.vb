@@ -87,10 +87,10 @@ Namespace ZENDEZO
 				_hasStageRow = CInt(_panelObjects(178).V(0))
 				_hasSummaryRow = CInt(_panelObjects(312).V(0))
 			End If
-			Width = CInt(_panelObjects(320).V(0))
+			SimulationCount = CInt(_panelObjects(320).V(0))
 			' Widths below 2 are replaced by 1000.
-			If Width < 2 Then
-				Width = 1000
+			If SimulationCount < 2 Then
+				SimulationCount = 1000
 			End If
 			Count = CInt(_panelObjects(321).V(0))
 			_hasSpendingTitle = CInt(_panelObjects(323).V(0))

@@ -94,7 +94,7 @@ Partial Public NotInheritable Class GSTwoMeansTNI
     Dim Total As Integer
     Dim Index As Integer
     Dim _rowCount As Integer
-    Dim Width As Integer
+    Dim SimulationCount As Integer
     Dim Height As Integer
     Dim _panelObjects() As Reporting.Reporting2.PanelObjType
     Dim _rowValues() As Object

@@ -87,10 +87,10 @@ Partial Public NotInheritable Class GSTwoMeansTSM
          _emitRejectLabel = CInt(PanelObjects(178).V(0))
          _emitAcceptLabel = CInt(PanelObjects(312).V(0))
       End If
-      _gridLineCount = CInt(PanelObjects(320).V(0))
+      _simulationCount = CInt(PanelObjects(320).V(0))
       ' A count below 2, including 0 or a negative value, is replaced by 1000.
-      If _gridLineCount < 2 Then
-         _gridLineCount = 1000
+      If _simulationCount < 2 Then
+         _simulationCount = 1000
       End If
       _plotWidth = CInt(PanelObjects(321).V(0))
       _emitSecondaryA = CInt(PanelObjects(323).V(0))

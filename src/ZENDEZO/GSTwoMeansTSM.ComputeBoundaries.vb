@@ -7,7 +7,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
     ''' Simulates the looks not yet taken and writes one report block per scenario (Del). Dsgn is
     ''' the number of looks already completed. While it is below _groupCount, the observed data are
     ''' extended to the final planned size and boundary-crossing rates are estimated over
-    ''' _gridLineCount replicates; otherwise only a summary block is written. NumAtEnds3 returns the
+    ''' _simulationCount replicates; otherwise only a summary block is written. NumAtEnds3 returns the
     ''' number of rows written for the last scenario processed. If every scenario is skipped by its
     ''' flag, NumAtEnds3 keeps the caller's value.
     ''' </summary>
@@ -72,9 +72,9 @@ Partial Public NotInheritable Class GSTwoMeansTSM
 
             ' ZZ holds one statistic per scenario, per remaining look (1 = the first look after
             ' Dsgn) and per replicate; index 0 in each dimension is unused. Its size is NumDels x
-            ' remaining looks x _gridLineCount. For example, 2 scenarios, 4 remaining looks and
+            ' remaining looks x _simulationCount. For example, 2 scenarios, 4 remaining looks and
             ' 10000 replicates take 3 x 5 x 10001 doubles, about 1.2 MB.
-            ReDim ZZ(_looks(0).NumDels, _groupCount - Dsgn, _gridLineCount)
+            ReDim ZZ(_looks(0).NumDels, _groupCount - Dsgn, _simulationCount)
             'Compute the test statistic at each remaining look
             For Del = 1 To _looks(0).NumDels
                 ' Scenario 1 uses the design means and runs only when DelDesignFlag is nonzero.
@@ -84,12 +84,12 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                 If Del = 1 And _looks(0).DelDesignFlag = 0 Then Continue For
                 If Del = 2 And _looks(0).DelDataFlag = 0 Then Continue For
 
-                For TTT1 = 1 To _gridLineCount
+                For TTT1 = 1 To _simulationCount
 
                     ' A progress note every 1000 replicates; runs with fewer than 1000 replicates
                     ' print none.
                     If TTT1 Mod 1000 = 0 Then
-                        StyleMapper.AppendLine(Panel.RichTextBox_Notes, StringTable.ReadString(1124510) & TTT1.ToString & StringTable.ReadString(49839) & _gridLineCount.ToString & StringTable.ReadString(37224))
+                        StyleMapper.AppendLine(Panel.RichTextBox_Notes, StringTable.ReadString(1124510) & TTT1.ToString & StringTable.ReadString(49839) & _simulationCount.ToString & StringTable.ReadString(37224))
                     End If
                     'Create 2 sets of data
                     SimY1 = New Double(N1) {}
@@ -250,10 +250,10 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                 ' only when _plotWidth = 0 and are rebuilt for each scenario, so flags never carry
                 ' from one scenario to the next. With _plotWidth = 1 the flags are never read.
                 If _plotWidth = 0 Then
-                    ReDim LTTT1(_gridLineCount)
-                    ReDim LTTT2(_gridLineCount)
-                    ReDim LTPAT1(_gridLineCount)
-                    ReDim LTPAT2(_gridLineCount)
+                    ReDim LTTT1(_simulationCount)
+                    ReDim LTTT2(_simulationCount)
+                    ReDim LTPAT1(_simulationCount)
+                    ReDim LTPAT2(_simulationCount)
                 End If
                 ' Crossing fractions per look, 1-based. They are re-created for each scenario, so
                 ' entries for completed looks are always 0.
@@ -270,7 +270,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                     If NumAtEnds3 = 0 Or CountS1 = 0 Then
                         CountS1 = 1
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(Dsgn).Del(Del).Delta, StringTable.ReadString(181898)), 0, _sheet)
-                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_gridLineCount, CStr(0)), 0, _sheet, 3)
+                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_simulationCount, CStr(0)), 0, _sheet, 3)
                         AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, _sheet, 3)
                         PlotFrameLayout.AddBindingRules(_looks(0), _sheet)
                         PlotFrameLayout.WriteDesignNotes(_plotWidth, _looks(0), _sheet)
@@ -372,7 +372,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                     End With
 
                     ' Probabilities are computed only for looks after Dsgn. Each fraction is a
-                    ' count over _gridLineCount; for example, 250 crossings in 10000 replicates
+                    ' count over _simulationCount; for example, 250 crossings in 10000 replicates
                     ' gives 0.025.
                     Select Case _looks(0).GSDesign
                         Case 1
@@ -392,13 +392,13 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                         ' over the remaining looks give the cumulative stopping
                                         ' rate.
                                         If _plotWidth = 1 Then
-                                            For TPAT1 = 1 To _gridLineCount
+                                            For TPAT1 = 1 To _simulationCount
                                                 If ZZ(Del, I1 - Dsgn, TPAT1) > ConvertZtoT(.BE.HiBndZ(I1), .df(I1)) Then
                                                     NumE += 1
                                                 End If
                                             Next
                                         Else
-                                            For TPAT1 = 1 To _gridLineCount
+                                            For TPAT1 = 1 To _simulationCount
                                                 If LTTT1(TPAT1) = 0 Then
                                                     If ZZ(Del, I1 - Dsgn, TPAT1) > ConvertZtoT(.BE.HiBndZ(I1), .df(I1)) Then
                                                         NumE += 1
@@ -407,20 +407,20 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                                 End If
                                             Next
                                         End If
-                                        TTT1Lo(I1) = NumE / _gridLineCount
+                                        TTT1Lo(I1) = NumE / _simulationCount
                                     End If
                                 Else
                                     _rowValues(4) = ListSamples.FormatNumberValue(ConvertZtoT(TenToMissing(.BE.LoBndZ(I1)), .df(I1)), _colorName)
                                     If I1 > Dsgn Then
                                         NumE = 0
                                         If _plotWidth = 1 Then
-                                            For TPAT1 = 1 To _gridLineCount
+                                            For TPAT1 = 1 To _simulationCount
                                                 If ZZ(Del, I1 - Dsgn, TPAT1) < ConvertZtoT(.BE.LoBndZ(I1), .df(I1)) Then
                                                     NumE += 1
                                                 End If
                                             Next
                                         Else
-                                            For TPAT1 = 1 To _gridLineCount
+                                            For TPAT1 = 1 To _simulationCount
                                                 If LTTT1(TPAT1) = 0 Then
                                                     If ZZ(Del, I1 - Dsgn, TPAT1) < ConvertZtoT(.BE.LoBndZ(I1), .df(I1)) Then
                                                         NumE += 1
@@ -429,7 +429,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                                 End If
                                             Next
                                         End If
-                                        TTT1Lo(I1) = NumE / _gridLineCount
+                                        TTT1Lo(I1) = NumE / _simulationCount
                                     End If
                                 End If
                                 ' FormatValue receives I1 and Dsgn along with the fraction. For
@@ -448,7 +448,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                         NumE = 0
                                         NumH = 0
                                         If _plotWidth = 1 Then
-                                            For TPAT1 = 1 To _gridLineCount
+                                            For TPAT1 = 1 To _simulationCount
                                                 ' In per-look mode, the ElseIf keeps a replicate
                                                 ' from counting as both efficacy and harm at the
                                                 ' same look.
@@ -463,7 +463,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                             ' replicate that stopped for efficacy can still count
                                             ' as a first harm crossing at a later look, and the
                                             ' reverse.
-                                            For TPAT1 = 1 To _gridLineCount
+                                            For TPAT1 = 1 To _simulationCount
                                                 If LTTT1(TPAT1) = 0 Then
                                                     If ZZ(Del, I1 - Dsgn, TPAT1) > ConvertZtoT(.BE.HiBndZ(I1), .df(I1)) Then
                                                         NumE += 1
@@ -478,8 +478,8 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                                 End If
                                             Next
                                         End If
-                                        TTT1Lo(I1) = NumE / _gridLineCount
-                                        TTT1Hi(I1) = NumH / _gridLineCount
+                                        TTT1Lo(I1) = NumE / _simulationCount
+                                        TTT1Hi(I1) = NumH / _simulationCount
                                     End If
                                     _rowValues(5) = FormatValue(I1, Dsgn, TTT1Lo(I1), _infoValueFormat)
                                     _rowValues(7) = FormatValue(I1, Dsgn, TTT1Hi(I1), _infoValueFormat)
@@ -490,7 +490,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                         NumE = 0
                                         NumH = 0
                                         If _plotWidth = 1 Then
-                                            For TPAT1 = 1 To _gridLineCount
+                                            For TPAT1 = 1 To _simulationCount
                                                 If ZZ(Del, I1 - Dsgn, TPAT1) < ConvertZtoT(.BE.LoBndZ(I1), .df(I1)) Then
                                                     NumE += 1
                                                 ElseIf ZZ(Del, I1 - Dsgn, TPAT1) > ConvertZtoT(.BH.HiBndZ(I1), .df(I1)) Then
@@ -498,7 +498,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                                 End If
                                             Next
                                         Else
-                                            For TPAT1 = 1 To _gridLineCount
+                                            For TPAT1 = 1 To _simulationCount
                                                 If LTTT1(TPAT1) = 0 Then
                                                     If ZZ(Del, I1 - Dsgn, TPAT1) < ConvertZtoT(.BE.LoBndZ(I1), .df(I1)) Then
                                                         NumE += 1
@@ -513,8 +513,8 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                                 End If
                                             Next
                                         End If
-                                        TTT1Lo(I1) = NumE / _gridLineCount
-                                        TTT1Hi(I1) = NumH / _gridLineCount
+                                        TTT1Lo(I1) = NumE / _simulationCount
+                                        TTT1Hi(I1) = NumH / _simulationCount
                                     End If
                                     _rowValues(5) = FormatValue(I1, Dsgn, TTT1Lo(I1), _infoValueFormat)
                                     _rowValues(7) = FormatValue(I1, Dsgn, TTT1Hi(I1), _infoValueFormat)
@@ -530,7 +530,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                         NumE = 0
                                         NumFE = 0
                                         If _plotWidth = 1 Then
-                                            For TPAT1 = 1 To _gridLineCount
+                                            For TPAT1 = 1 To _simulationCount
                                                 If ZZ(Del, I1 - Dsgn, TPAT1) > ConvertZtoT(.BE.HiBndZ(I1), .df(I1)) Then
                                                     NumE += 1
                                                 ElseIf ZZ(Del, I1 - Dsgn, TPAT1) < ConvertZtoT(.BFE.LoBndZ(I1), .df(I1)) Then
@@ -538,7 +538,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                                 End If
                                             Next
                                         Else
-                                            For TPAT1 = 1 To _gridLineCount
+                                            For TPAT1 = 1 To _simulationCount
                                                 If LTTT1(TPAT1) = 0 Then
                                                     If ZZ(Del, I1 - Dsgn, TPAT1) > ConvertZtoT(.BE.HiBndZ(I1), .df(I1)) Then
                                                         NumE += 1
@@ -564,8 +564,8 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                                 End If
                                             Next
                                         End If
-                                        TTT1Lo(I1) = NumE / _gridLineCount
-                                        TTT2Lo(I1) = NumFE / _gridLineCount
+                                        TTT1Lo(I1) = NumE / _simulationCount
+                                        TTT2Lo(I1) = NumFE / _simulationCount
                                     End If
                                     _rowValues(5) = FormatValue(I1, Dsgn, TTT1Lo(I1), _infoValueFormat)
                                     _rowValues(7) = FormatValue(I1, Dsgn, TTT2Lo(I1), _infoValueFormat)
@@ -576,7 +576,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                         NumE = 0
                                         NumFE = 0
                                         If _plotWidth = 1 Then
-                                            For TPAT1 = 1 To _gridLineCount
+                                            For TPAT1 = 1 To _simulationCount
                                                 If ZZ(Del, I1 - Dsgn, TPAT1) < ConvertZtoT(.BE.LoBndZ(I1), .df(I1)) Then
                                                     NumE += 1
                                                 ElseIf ZZ(Del, I1 - Dsgn, TPAT1) > ConvertZtoT(.BFE.HiBndZ(I1), .df(I1)) Then
@@ -584,7 +584,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                                 End If
                                             Next
                                         Else
-                                            For TPAT1 = 1 To _gridLineCount
+                                            For TPAT1 = 1 To _simulationCount
                                                 If LTTT1(TPAT1) = 0 Then
                                                     If ZZ(Del, I1 - Dsgn, TPAT1) < ConvertZtoT(.BE.LoBndZ(I1), .df(I1)) Then
                                                         NumE += 1
@@ -603,8 +603,8 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                                 End If
                                             Next
                                         End If
-                                        TTT1Lo(I1) = NumE / _gridLineCount
-                                        TTT2Lo(I1) = NumFE / _gridLineCount
+                                        TTT1Lo(I1) = NumE / _simulationCount
+                                        TTT2Lo(I1) = NumFE / _simulationCount
                                     End If
                                     _rowValues(5) = FormatValue(I1, Dsgn, TTT1Lo(I1), _infoValueFormat)
                                     _rowValues(7) = FormatValue(I1, Dsgn, TTT2Lo(I1), _infoValueFormat)
@@ -625,7 +625,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                         NumH = 0
                                         NumFH = 0
                                         If _plotWidth = 1 Then
-                                            For TPAT1 = 1 To _gridLineCount
+                                            For TPAT1 = 1 To _simulationCount
                                                 ' In per-look mode with four bounds, efficacy versus
                                                 ' efficacy-futility and harm versus harm-futility
                                                 ' are each exclusive pairs. A replicate can still
@@ -642,7 +642,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                                 End If
                                             Next
                                         Else
-                                            For TPAT1 = 1 To _gridLineCount
+                                            For TPAT1 = 1 To _simulationCount
                                                 ' Sequential mode with four bounds tests efficacy
                                                 ' first, then harm, then futility, and all three
                                                 ' share LTTT1. A replicate therefore stops at the
@@ -705,10 +705,10 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                                 End If
                                             Next
                                         End If
-                                        TTT1Lo(I1) = NumE / _gridLineCount
-                                        TTT2Lo(I1) = NumFE / _gridLineCount
-                                        TTT1Hi(I1) = NumH / _gridLineCount
-                                        TTT2Hi(I1) = NumFH / _gridLineCount
+                                        TTT1Lo(I1) = NumE / _simulationCount
+                                        TTT2Lo(I1) = NumFE / _simulationCount
+                                        TTT1Hi(I1) = NumH / _simulationCount
+                                        TTT2Hi(I1) = NumFH / _simulationCount
                                     End If
                                     _rowValues(5) = FormatValue(I1, Dsgn, TTT1Lo(I1), _infoValueFormat)
                                     _rowValues(7) = FormatValue(I1, Dsgn, TTT2Lo(I1), _infoValueFormat)
@@ -729,7 +729,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                         NumH = 0
                                         NumFH = 0
                                         If _plotWidth = 1 Then
-                                            For TPAT1 = 1 To _gridLineCount
+                                            For TPAT1 = 1 To _simulationCount
                                                 If ZZ(Del, I1 - Dsgn, TPAT1) < ConvertZtoT(.BE.LoBndZ(I1), .df(I1)) Then
                                                     NumE += 1
                                                 ElseIf ZZ(Del, I1 - Dsgn, TPAT1) > ConvertZtoT(.BFE.HiBndZ(I1), .df(I1)) Then
@@ -744,7 +744,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                         Else
                                             ' Same test order and binding rules as the sequential
                                             ' branch above, with the bounds mirrored.
-                                            For TPAT1 = 1 To _gridLineCount
+                                            For TPAT1 = 1 To _simulationCount
                                                 If LTTT1(TPAT1) = 0 Then
                                                     If ZZ(Del, I1 - Dsgn, TPAT1) < ConvertZtoT(.BE.LoBndZ(I1), .df(I1)) Then
                                                         NumE += 1
@@ -791,10 +791,10 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                                 End If
                                             Next
                                         End If
-                                        TTT1Lo(I1) = NumE / _gridLineCount
-                                        TTT2Lo(I1) = NumFE / _gridLineCount
-                                        TTT1Hi(I1) = NumH / _gridLineCount
-                                        TTT2Hi(I1) = NumFH / _gridLineCount
+                                        TTT1Lo(I1) = NumE / _simulationCount
+                                        TTT2Lo(I1) = NumFE / _simulationCount
+                                        TTT1Hi(I1) = NumH / _simulationCount
+                                        TTT2Hi(I1) = NumFH / _simulationCount
                                     End If
                                     _rowValues(5) = FormatValue(I1, Dsgn, TTT1Lo(I1), _infoValueFormat)
                                     _rowValues(7) = FormatValue(I1, Dsgn, TTT2Lo(I1), _infoValueFormat)
@@ -815,7 +815,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                         NumE = 0
                                         NumFE = 0
                                         If _plotWidth = 1 Then
-                                            For TPAT1 = 1 To _gridLineCount
+                                            For TPAT1 = 1 To _simulationCount
                                                 If ZZ(Del, I1 - Dsgn, TPAT1) > ConvertZtoT(.BE.HiBndZ(I1), .df(I1)) Then
                                                     NumE += 1
                                                 ElseIf ZZ(Del, I1 - Dsgn, TPAT1) < ConvertZtoT(.BFE.LoBndZ(I1), .df(I1)) Then
@@ -823,7 +823,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                                 End If
                                             Next
                                         Else
-                                            For TPAT1 = 1 To _gridLineCount
+                                            For TPAT1 = 1 To _simulationCount
                                                 If LTTT1(TPAT1) = 0 Then
                                                     If ZZ(Del, I1 - Dsgn, TPAT1) > ConvertZtoT(.BE.HiBndZ(I1), .df(I1)) Then
                                                         NumE += 1
@@ -842,8 +842,8 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                                 End If
                                             Next
                                         End If
-                                        TTT1Lo(I1) = NumE / _gridLineCount
-                                        TTT2Lo(I1) = NumFE / _gridLineCount
+                                        TTT1Lo(I1) = NumE / _simulationCount
+                                        TTT2Lo(I1) = NumFE / _simulationCount
                                     End If
                                     _rowValues(5) = FormatValue(I1, Dsgn, TTT1Lo(I1), _infoValueFormat)
                                     _rowValues(7) = FormatValue(I1, Dsgn, TTT2Lo(I1), _infoValueFormat)
@@ -854,7 +854,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                         NumE = 0
                                         NumFE = 0
                                         If _plotWidth = 1 Then
-                                            For TPAT1 = 1 To _gridLineCount
+                                            For TPAT1 = 1 To _simulationCount
                                                 If ZZ(Del, I1 - Dsgn, TPAT1) < ConvertZtoT(.BE.LoBndZ(I1), .df(I1)) Then
                                                     NumE += 1
                                                 ElseIf ZZ(Del, I1 - Dsgn, TPAT1) > ConvertZtoT(.BFE.HiBndZ(I1), .df(I1)) Then
@@ -862,7 +862,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                                 End If
                                             Next
                                         Else
-                                            For TPAT1 = 1 To _gridLineCount
+                                            For TPAT1 = 1 To _simulationCount
                                                 If LTTT1(TPAT1) = 0 Then
                                                     If ZZ(Del, I1 - Dsgn, TPAT1) < ConvertZtoT(.BE.LoBndZ(I1), .df(I1)) Then
                                                         NumE += 1
@@ -881,8 +881,8 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                                 End If
                                             Next
                                         End If
-                                        TTT1Lo(I1) = NumE / _gridLineCount
-                                        TTT2Lo(I1) = NumFE / _gridLineCount
+                                        TTT1Lo(I1) = NumE / _simulationCount
+                                        TTT2Lo(I1) = NumFE / _simulationCount
                                     End If
                                     _rowValues(5) = FormatValue(I1, Dsgn, TTT1Lo(I1), _infoValueFormat)
                                     _rowValues(7) = FormatValue(I1, Dsgn, TTT2Lo(I1), _infoValueFormat)
@@ -905,7 +905,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                         NumH = 0
                                         NumFH = 0
                                         If _plotWidth = 1 Then
-                                            For TPAT1 = 1 To _gridLineCount
+                                            For TPAT1 = 1 To _simulationCount
                                                 If ZZ(Del, I1 - Dsgn, TPAT1) > ConvertZtoT(.BE.HiBndZ(I1), .df(I1)) Then
                                                     NumE += 1
                                                 ElseIf ZZ(Del, I1 - Dsgn, TPAT1) < ConvertZtoT(.BFE.LoBndZ(I1), .df(I1)) Then
@@ -918,7 +918,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                                 End If
                                             Next
                                         Else
-                                            For TPAT1 = 1 To _gridLineCount
+                                            For TPAT1 = 1 To _simulationCount
                                                 If LTTT1(TPAT1) = 0 Then
                                                     If ZZ(Del, I1 - Dsgn, TPAT1) > ConvertZtoT(.BE.HiBndZ(I1), .df(I1)) Then
                                                         NumE += 1
@@ -965,10 +965,10 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                                 End If
                                             Next
                                         End If
-                                        TTT1Lo(I1) = NumE / _gridLineCount
-                                        TTT2Lo(I1) = NumFE / _gridLineCount
-                                        TTT1Hi(I1) = NumH / _gridLineCount
-                                        TTT2Hi(I1) = NumFH / _gridLineCount
+                                        TTT1Lo(I1) = NumE / _simulationCount
+                                        TTT2Lo(I1) = NumFE / _simulationCount
+                                        TTT1Hi(I1) = NumH / _simulationCount
+                                        TTT2Hi(I1) = NumFH / _simulationCount
                                     End If
                                     _rowValues(5) = FormatValue(I1, Dsgn, TTT1Lo(I1), _infoValueFormat)
                                     _rowValues(7) = FormatValue(I1, Dsgn, TTT2Lo(I1), _infoValueFormat)
@@ -985,7 +985,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                         NumH = 0
                                         NumFH = 0
                                         If _plotWidth = 1 Then
-                                            For TPAT1 = 1 To _gridLineCount
+                                            For TPAT1 = 1 To _simulationCount
                                                 If ZZ(Del, I1 - Dsgn, TPAT1) < ConvertZtoT(.BE.LoBndZ(I1), .df(I1)) Then
                                                     NumE += 1
                                                 ElseIf ZZ(Del, I1 - Dsgn, TPAT1) > ConvertZtoT(.BFE.HiBndZ(I1), .df(I1)) Then
@@ -998,7 +998,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                                 End If
                                             Next
                                         Else
-                                            For TPAT1 = 1 To _gridLineCount
+                                            For TPAT1 = 1 To _simulationCount
                                                 If LTTT1(TPAT1) = 0 Then
                                                     If ZZ(Del, I1 - Dsgn, TPAT1) < ConvertZtoT(.BE.LoBndZ(I1), .df(I1)) Then
                                                         NumE += 1
@@ -1045,10 +1045,10 @@ Partial Public NotInheritable Class GSTwoMeansTSM
                                                 End If
                                             Next
                                         End If
-                                        TTT1Lo(I1) = NumE / _gridLineCount
-                                        TTT2Lo(I1) = NumFE / _gridLineCount
-                                        TTT1Hi(I1) = NumH / _gridLineCount
-                                        TTT2Hi(I1) = NumFH / _gridLineCount
+                                        TTT1Lo(I1) = NumE / _simulationCount
+                                        TTT2Lo(I1) = NumFE / _simulationCount
+                                        TTT1Hi(I1) = NumH / _simulationCount
+                                        TTT2Hi(I1) = NumFH / _simulationCount
                                     End If
                                     _rowValues(5) = FormatValue(I1, Dsgn, TTT1Lo(I1), _infoValueFormat)
                                     _rowValues(7) = FormatValue(I1, Dsgn, TTT2Lo(I1), _infoValueFormat)

@@ -93,10 +93,10 @@ Partial Public NotInheritable Class GSTwoPoissons
 
         End If
 
-        Iterations = CInt(_panelObjects(320).V(0))
+        SimulationCount = CInt(_panelObjects(320).V(0))
 
         ' A count below 2 falls back to 1000 iterations.
-        If Iterations < 2 Then Iterations = 1000
+        If SimulationCount < 2 Then SimulationCount = 1000
         Rows = CInt(_panelObjects(321).V(0))
         _titleRowA = CInt(_panelObjects(302).V(0))
         _titleRowB = CInt(_panelObjects(303).V(0))

@@ -59,9 +59,9 @@ Namespace ZENDEZO
                 Next
 
                 ' The dimensions are scenario, look offset after StudyGroup, and simulation, each
-                ' used from index 1. Example: NumDels 2, _lastIndex 4, StudyGroup 1 and Iterations
+                ' used from index 1. Example: NumDels 2, _lastIndex 4, StudyGroup 1 and SimulationCount
                 ' 10000 give 3 x 4 x 10001 doubles, about 960 KB.
-                Data3 = New Double(_looks(0).NumDels, _lastIndex - StudyGroup, Iterations) {}
+                Data3 = New Double(_looks(0).NumDels, _lastIndex - StudyGroup, SimulationCount) {}
 
                 ' The same two flags decide which scenarios are simulated here and which are
                 ' reported below. Both loops must skip the same scenarios.
@@ -74,12 +74,12 @@ Namespace ZENDEZO
                         Continue For
                     End If
 
-                    For sim = 1 To Iterations
+                    For sim = 1 To SimulationCount
 
                         ' A progress note is written every 1000 trials, restarting for each
                         ' scenario. Runs of fewer than 1000 iterations write none.
                         If (sim Mod 1000) = 0 Then
-                            StyleMapper.AppendLine(PanelForm.RichTextBox_Notes, StringTable.ReadString(1124510) & sim.ToString & StringTable.ReadString(49839) & Iterations.ToString & StringTable.ReadString(37224))
+                            StyleMapper.AppendLine(PanelForm.RichTextBox_Notes, StringTable.ReadString(1124510) & sim.ToString & StringTable.ReadString(49839) & SimulationCount.ToString & StringTable.ReadString(37224))
                         End If
 
                         ' New buffers are made for each trial. The observed part is copied again
@@ -168,10 +168,10 @@ Namespace ZENDEZO
                     ' looks count only trials still running. They are read only when Rows is not
                     ' 1.
                     If Rows = 0 Then
-                        BadEm = New Integer(Iterations) {}
-                        BadEmU = New Integer(Iterations) {}
-                        BadEmL = New Integer(Iterations) {}
-                        BadEm2L = New Integer(Iterations) {}
+                        BadEm = New Integer(SimulationCount) {}
+                        BadEmU = New Integer(SimulationCount) {}
+                        BadEmL = New Integer(SimulationCount) {}
+                        BadEm2L = New Integer(SimulationCount) {}
                     End If
                     ' These arrays are reallocated for each scenario. Entries for looks up to
                     ' StudyGroup are never set and stay 0, but they are still passed to
@@ -190,7 +190,7 @@ Namespace ZENDEZO
 
                             titleShown = 1
                             AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(StudyGroup).Del(del).Delta, StringTable.ReadString(181898)), 0, ReportSheet)
-                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(Iterations, 0), 0, ReportSheet, 3)
+                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(SimulationCount, 0), 0, ReportSheet, 3)
                             AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, ReportSheet, 3)
                             PlotFrameLayout.AddBindingRules(_looks(0), ReportSheet)
                             PlotFrameLayout.WriteDesignNotes(Rows, _looks(0), ReportSheet)
@@ -329,7 +329,7 @@ Namespace ZENDEZO
                                             ' The result is the chance of being past the boundary
                                             ' at that look, regardless of earlier looks.
                                             If Rows = 1 Then
-                                                For t1 = 1 To Iterations
+                                                For t1 = 1 To SimulationCount
                                                     If Data3(del, i - StudyGroup, t1) > .BE.HiBndZ(i) Then
                                                         Kount1 += 1
                                                     End If
@@ -339,7 +339,7 @@ Namespace ZENDEZO
                                                 ' look where it crosses, then flagged so later looks
                                                 ' ignore it. These per-look values add up to the
                                                 ' cumulative chance of stopping by a given look.
-                                                For t1 = 1 To Iterations
+                                                For t1 = 1 To SimulationCount
                                                     If BadEm(t1) = 0 Then
                                                         If Data3(del, i - StudyGroup, t1) > .BE.HiBndZ(i) Then
                                                             Kount1 += 1
@@ -354,20 +354,20 @@ Namespace ZENDEZO
                                             ' them already flagged, the result is 230 / 10000 =
                                             ' 0.023. With zero iterations this is 0 / 0, which
                                             ' yields NaN.
-                                            PwrSumz(i) = Kount1 / Iterations
+                                            PwrSumz(i) = Kount1 / SimulationCount
                                         End If
                                     Else
                                         RowBuffer(4) = ListSamples.FormatNumberValue(TenToMissing(.BE.LoBndZ(i)), DateText)
                                         If i > StudyGroup Then
                                             Kount1 = 0
                                             If Rows = 1 Then
-                                                For t1 = 1 To Iterations
+                                                For t1 = 1 To SimulationCount
                                                     If Data3(del, i - StudyGroup, t1) < .BE.LoBndZ(i) Then
                                                         Kount1 += 1
                                                     End If
                                                 Next
                                             Else
-                                                For t1 = 1 To Iterations
+                                                For t1 = 1 To SimulationCount
                                                     If BadEm(t1) = 0 Then
                                                         If Data3(del, i - StudyGroup, t1) < .BE.LoBndZ(i) Then
                                                             Kount1 += 1
@@ -376,7 +376,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            PwrSumz(i) = Kount1 / Iterations
+                                            PwrSumz(i) = Kount1 / SimulationCount
                                         End If
                                     End If
                                 End With
@@ -402,7 +402,7 @@ Namespace ZENDEZO
                                             ' With Rows 1, a trial past the efficacy boundary is
                                             ' not also counted for BH at the same look.
                                             If Rows = 1 Then
-                                                For t1 = 1 To Iterations
+                                                For t1 = 1 To SimulationCount
                                                     If Data3(del, i - StudyGroup, t1) > .BE.HiBndZ(i) Then
                                                         Kount1 += 1
                                                     ElseIf Data3(del, i - StudyGroup, t1) < .BH.LoBndZ(i) Then
@@ -414,7 +414,7 @@ Namespace ZENDEZO
                                                 ' separate flags. A trial already counted for one
                                                 ' boundary can still be counted for the other at a
                                                 ' later look.
-                                                For t1 = 1 To Iterations
+                                                For t1 = 1 To SimulationCount
                                                     If BadEm(t1) = 0 Then
                                                         If Data3(del, i - StudyGroup, t1) > .BE.HiBndZ(i) Then
                                                             Kount1 += 1
@@ -429,8 +429,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            PwrSumz(i) = Kount1 / Iterations
-                                            PwrSumzU(i) = Kount3 / Iterations
+                                            PwrSumz(i) = Kount1 / SimulationCount
+                                            PwrSumzU(i) = Kount3 / SimulationCount
                                         End If
 
                                         RowBuffer(5) = FormatValue(i, StudyGroup, PwrSumz(i), _propsActFormat)
@@ -443,7 +443,7 @@ Namespace ZENDEZO
                                             Kount1 = 0
                                             Kount3 = 0
                                             If Rows = 1 Then
-                                                For t1 = 1 To Iterations
+                                                For t1 = 1 To SimulationCount
                                                     If Data3(del, i - StudyGroup, t1) < .BE.LoBndZ(i) Then
                                                         Kount1 += 1
                                                     ElseIf Data3(del, i - StudyGroup, t1) > .BH.HiBndZ(i) Then
@@ -451,7 +451,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             Else
-                                                For t1 = 1 To Iterations
+                                                For t1 = 1 To SimulationCount
                                                     If BadEm(t1) = 0 Then
                                                         If Data3(del, i - StudyGroup, t1) < .BE.LoBndZ(i) Then
                                                             Kount1 += 1
@@ -466,8 +466,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            PwrSumz(i) = Kount1 / Iterations
-                                            PwrSumzU(i) = Kount3 / Iterations
+                                            PwrSumz(i) = Kount1 / SimulationCount
+                                            PwrSumzU(i) = Kount3 / SimulationCount
                                         End If
 
                                         RowBuffer(5) = FormatValue(i, StudyGroup, PwrSumz(i), _propsActFormat)
@@ -491,7 +491,7 @@ Namespace ZENDEZO
                                             Kount1 = 0
                                             Kount2 = 0
                                             If Rows = 1 Then
-                                                For t1 = 1 To Iterations
+                                                For t1 = 1 To SimulationCount
                                                     If Data3(del, i - StudyGroup, t1) > .BE.HiBndZ(i) Then
                                                         Kount1 += 1
                                                     ElseIf Data3(del, i - StudyGroup, t1) < .BFE.LoBndZ(i) Then
@@ -499,7 +499,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             Else
-                                                For t1 = 1 To Iterations
+                                                For t1 = 1 To SimulationCount
                                                     If BadEm(t1) = 0 Then
                                                         If Data3(del, i - StudyGroup, t1) > .BE.HiBndZ(i) Then
                                                             Kount1 += 1
@@ -526,8 +526,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            PwrSumz(i) = Kount1 / Iterations
-                                            PwrSumzL(i) = Kount2 / Iterations
+                                            PwrSumz(i) = Kount1 / SimulationCount
+                                            PwrSumzL(i) = Kount2 / SimulationCount
                                         End If
 
                                         RowBuffer(5) = FormatValue(i, StudyGroup, PwrSumz(i), _propsActFormat)
@@ -542,7 +542,7 @@ Namespace ZENDEZO
                                             Kount1 = 0
                                             Kount2 = 0
                                             If Rows = 1 Then
-                                                For t1 = 1 To Iterations
+                                                For t1 = 1 To SimulationCount
                                                     If Data3(del, i - StudyGroup, t1) < .BE.LoBndZ(i) Then
                                                         Kount1 += 1
                                                     ElseIf Data3(del, i - StudyGroup, t1) > .BFE.HiBndZ(i) Then
@@ -550,7 +550,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             Else
-                                                For t1 = 1 To Iterations
+                                                For t1 = 1 To SimulationCount
                                                     If BadEm(t1) = 0 Then
                                                         If Data3(del, i - StudyGroup, t1) < .BE.LoBndZ(i) Then
                                                             Kount1 += 1
@@ -569,8 +569,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            PwrSumz(i) = Kount1 / Iterations
-                                            PwrSumzL(i) = Kount2 / Iterations
+                                            PwrSumz(i) = Kount1 / SimulationCount
+                                            PwrSumzL(i) = Kount2 / SimulationCount
                                         End If
 
                                         RowBuffer(5) = FormatValue(i, StudyGroup, PwrSumz(i), _propsActFormat)
@@ -604,7 +604,7 @@ Namespace ZENDEZO
                                             ' within a pair the first boundary wins at the same
                                             ' look.
                                             If Rows = 1 Then
-                                                For t1 = 1 To Iterations
+                                                For t1 = 1 To SimulationCount
                                                     If Data3(del, i - StudyGroup, t1) > .BE.HiBndZ(i) Then
                                                         Kount1 += 1
                                                     ElseIf Data3(del, i - StudyGroup, t1) < .BFE.LoBndZ(i) Then
@@ -622,7 +622,7 @@ Namespace ZENDEZO
                                                 ' tested first, then BH, then futility. A trial that
                                                 ' crosses an efficacy boundary at a look is never
                                                 ' counted as futility at that look.
-                                                For t1 = 1 To Iterations
+                                                For t1 = 1 To SimulationCount
                                                     If BadEm(t1) = 0 Then
                                                         If Data3(del, i - StudyGroup, t1) > .BE.HiBndZ(i) Then
                                                             Kount1 += 1
@@ -674,10 +674,10 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            PwrSumz(i) = Kount1 / Iterations
-                                            PwrSumzL(i) = Kount2 / Iterations
-                                            PwrSumzU(i) = Kount3 / Iterations
-                                            PwrSumzU2(i) = Kount4 / Iterations
+                                            PwrSumz(i) = Kount1 / SimulationCount
+                                            PwrSumzL(i) = Kount2 / SimulationCount
+                                            PwrSumzU(i) = Kount3 / SimulationCount
+                                            PwrSumzU2(i) = Kount4 / SimulationCount
                                         End If
 
                                         RowBuffer(5) = FormatValue(i, StudyGroup, PwrSumz(i), _propsActFormat)
@@ -698,7 +698,7 @@ Namespace ZENDEZO
                                             Kount3 = 0
                                             Kount4 = 0
                                             If Rows = 1 Then
-                                                For t1 = 1 To Iterations
+                                                For t1 = 1 To SimulationCount
                                                     If Data3(del, i - StudyGroup, t1) < .BE.LoBndZ(i) Then
                                                         Kount1 += 1
                                                     ElseIf Data3(del, i - StudyGroup, t1) > .BFE.HiBndZ(i) Then
@@ -711,7 +711,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             Else
-                                                For t1 = 1 To Iterations
+                                                For t1 = 1 To SimulationCount
                                                     If BadEm(t1) = 0 Then
                                                         If Data3(del, i - StudyGroup, t1) < .BE.LoBndZ(i) Then
                                                             Kount1 += 1
@@ -761,10 +761,10 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            PwrSumz(i) = Kount1 / Iterations
-                                            PwrSumzL(i) = Kount2 / Iterations
-                                            PwrSumzU(i) = Kount3 / Iterations
-                                            PwrSumzU2(i) = Kount4 / Iterations
+                                            PwrSumz(i) = Kount1 / SimulationCount
+                                            PwrSumzL(i) = Kount2 / SimulationCount
+                                            PwrSumzU(i) = Kount3 / SimulationCount
+                                            PwrSumzU2(i) = Kount4 / SimulationCount
                                         End If
 
                                         RowBuffer(5) = FormatValue(i, StudyGroup, PwrSumz(i), _propsActFormat)
@@ -790,7 +790,7 @@ Namespace ZENDEZO
                                             Kount1 = 0
                                             Kount2 = 0
                                             If Rows = 1 Then
-                                                For t1 = 1 To Iterations
+                                                For t1 = 1 To SimulationCount
                                                     If Data3(del, i - StudyGroup, t1) > .BE.HiBndZ(i) Then
                                                         Kount1 += 1
                                                     ElseIf Data3(del, i - StudyGroup, t1) < .BFE.LoBndZ(i) Then
@@ -798,7 +798,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             Else
-                                                For t1 = 1 To Iterations
+                                                For t1 = 1 To SimulationCount
                                                     If BadEm(t1) = 0 Then
                                                         If Data3(del, i - StudyGroup, t1) > .BE.HiBndZ(i) Then
                                                             Kount1 += 1
@@ -817,8 +817,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            PwrSumz(i) = Kount1 / Iterations
-                                            PwrSumzL(i) = Kount2 / Iterations
+                                            PwrSumz(i) = Kount1 / SimulationCount
+                                            PwrSumzL(i) = Kount2 / SimulationCount
                                         End If
 
                                         RowBuffer(5) = FormatValue(i, StudyGroup, PwrSumz(i), _propsActFormat)
@@ -831,7 +831,7 @@ Namespace ZENDEZO
                                             Kount1 = 0
                                             Kount2 = 0
                                             If Rows = 1 Then
-                                                For t1 = 1 To Iterations
+                                                For t1 = 1 To SimulationCount
                                                     If Data3(del, i - StudyGroup, t1) < .BE.LoBndZ(i) Then
                                                         Kount1 += 1
                                                     ElseIf Data3(del, i - StudyGroup, t1) > .BFE.HiBndZ(i) Then
@@ -839,7 +839,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             Else
-                                                For t1 = 1 To Iterations
+                                                For t1 = 1 To SimulationCount
                                                     If BadEm(t1) = 0 Then
                                                         If Data3(del, i - StudyGroup, t1) < .BE.LoBndZ(i) Then
                                                             Kount1 += 1
@@ -858,8 +858,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            PwrSumz(i) = Kount1 / Iterations
-                                            PwrSumzL(i) = Kount2 / Iterations
+                                            PwrSumz(i) = Kount1 / SimulationCount
+                                            PwrSumzL(i) = Kount2 / SimulationCount
                                         End If
 
                                         RowBuffer(5) = FormatValue(i, StudyGroup, PwrSumz(i), _propsActFormat)
@@ -888,7 +888,7 @@ Namespace ZENDEZO
                                             Kount3 = 0
                                             Kount4 = 0
                                             If Rows = 1 Then
-                                                For t1 = 1 To Iterations
+                                                For t1 = 1 To SimulationCount
                                                     If Data3(del, i - StudyGroup, t1) > .BE.HiBndZ(i) Then
                                                         Kount1 += 1
                                                     ElseIf Data3(del, i - StudyGroup, t1) < .BFE.LoBndZ(i) Then
@@ -901,7 +901,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             Else
-                                                For t1 = 1 To Iterations
+                                                For t1 = 1 To SimulationCount
                                                     If BadEm(t1) = 0 Then
                                                         If Data3(del, i - StudyGroup, t1) > .BE.HiBndZ(i) Then
                                                             Kount1 += 1
@@ -949,10 +949,10 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            PwrSumz(i) = Kount1 / Iterations
-                                            PwrSumzL(i) = Kount2 / Iterations
-                                            PwrSumzU(i) = Kount3 / Iterations
-                                            PwrSumzU2(i) = Kount4 / Iterations
+                                            PwrSumz(i) = Kount1 / SimulationCount
+                                            PwrSumzL(i) = Kount2 / SimulationCount
+                                            PwrSumzU(i) = Kount3 / SimulationCount
+                                            PwrSumzU2(i) = Kount4 / SimulationCount
                                         End If
 
                                         RowBuffer(5) = FormatValue(i, StudyGroup, PwrSumz(i), _propsActFormat)
@@ -971,7 +971,7 @@ Namespace ZENDEZO
                                             Kount3 = 0
                                             Kount4 = 0
                                             If Rows = 1 Then
-                                                For t1 = 1 To Iterations
+                                                For t1 = 1 To SimulationCount
                                                     If Data3(del, i - StudyGroup, t1) < .BE.LoBndZ(i) Then
                                                         Kount1 += 1
                                                     ElseIf Data3(del, i - StudyGroup, t1) > .BFE.HiBndZ(i) Then
@@ -984,7 +984,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             Else
-                                                For t1 = 1 To Iterations
+                                                For t1 = 1 To SimulationCount
                                                     If BadEm(t1) = 0 Then
                                                         If Data3(del, i - StudyGroup, t1) < .BE.LoBndZ(i) Then
                                                             Kount1 += 1
@@ -1032,10 +1032,10 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            PwrSumz(i) = Kount1 / Iterations
-                                            PwrSumzL(i) = Kount2 / Iterations
-                                            PwrSumzU(i) = Kount3 / Iterations
-                                            PwrSumzU2(i) = Kount4 / Iterations
+                                            PwrSumz(i) = Kount1 / SimulationCount
+                                            PwrSumzL(i) = Kount2 / SimulationCount
+                                            PwrSumzU(i) = Kount3 / SimulationCount
+                                            PwrSumzU2(i) = Kount4 / SimulationCount
                                         End If
 
                                         RowBuffer(5) = FormatValue(i, StudyGroup, PwrSumz(i), _propsActFormat)

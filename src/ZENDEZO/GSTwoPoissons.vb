@@ -99,7 +99,7 @@ Partial Public NotInheritable Class GSTwoPoissons
     Private Count As Integer
     Private Columns As Integer
     Private Segments As Integer
-    Private Iterations As Integer
+    Private SimulationCount As Integer
     Private Cycles As Integer
     Private _panelObjects As Reporting.Reporting2.PanelObjType()
     Private RowBuffer As Object()

@@ -117,10 +117,10 @@ Namespace ZENDEZO
                 ShowTitle = PanelObjects(178).V(0)
                 ShowSignature = PanelObjects(312).V(0)
             End If
-            Seed = PanelObjects(320).V(0)
+            SimulationCount = PanelObjects(320).V(0)
             ' Seeds below 2, including zero and negatives, fall back to 1000.
-            If Seed < 2 Then
-                Seed = 1000
+            If SimulationCount < 2 Then
+                SimulationCount = 1000
             End If
             PrecisionDigits = PanelObjects(321).V(0)
             TopHeaderCount = PanelObjects(302).V(0)

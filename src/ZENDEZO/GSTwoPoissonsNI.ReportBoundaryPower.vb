@@ -70,20 +70,20 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 				DummyM2(VarCnt) = _looks(TimeNow).X2(VarCnt)
 			Next
 			' This is indexed as (alternative, look offset, iteration). Example: 2 alternatives, 4
-			' remaining looks and Seed = 10000 give 3 × 5 × 10001 doubles, about 1.2 MB. Index 0
+			' remaining looks and SimulationCount = 10000 give 3 × 5 × 10001 doubles, about 1.2 MB. Index 0
 			' of each dimension stays unused.
-			ReDim SimPowerRes(_looks(0).NumDels, MaxStage - TimeNow, Seed)
+			ReDim SimPowerRes(_looks(0).NumDels, MaxStage - TimeNow, SimulationCount)
 
 			For DelCnt = 1 To _looks(0).NumDels
 				' These skip rules must match the ones in the summary loop. A summary for an
 				' alternative skipped here would read rows of SimPowerRes that are all zero.
 				If DelCnt = 1 And _looks(0).DelDesignFlag = 0 Then Continue For
 				If DelCnt = 2 And _looks(0).DelDataFlag = 0 Then Continue For
-				For JIterCnt = 1 To Seed
-					' Progress is written only at multiples of 1000. Example: Seed = 2500 reports
+				For JIterCnt = 1 To SimulationCount
+					' Progress is written only at multiples of 1000. Example: SimulationCount = 2500 reports
 					' at 1000 and 2000, and runs under 1000 report nothing.
 					If ((JIterCnt Mod 1000) = 0) Then
-						StyleMapper.AppendLine(PanelForm.RichTextBox_Notes, "................. " & JIterCnt.ToString & " of " & Seed.ToString & " iterations...........")
+						StyleMapper.AppendLine(PanelForm.RichTextBox_Notes, "................. " & JIterCnt.ToString & " of " & SimulationCount.ToString & " iterations...........")
 					End If
 					' PLUG IN DATA ARRAYS
 					ReDim VectorX1(DelThruTimeNow)
@@ -160,10 +160,10 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 				' They are used only by the branches taken when PrecisionDigits is not 1, and they
 				' are allocated only when PrecisionDigits is 0.
 				If PrecisionDigits = 0 Then
-					ReDim NSimType1Data(Seed)
-					ReDim NSimType2Data(Seed)
-					ReDim StpType1Data(Seed)
-					ReDim StpType2Data(Seed)
+					ReDim NSimType1Data(SimulationCount)
+					ReDim NSimType2Data(SimulationCount)
+					ReDim StpType1Data(SimulationCount)
+					ReDim StpType2Data(SimulationCount)
 				End If
 				' These arrays are reset for each alternative. Entries for looks at or before
 				' TimeNow are never assigned and stay 0.
@@ -178,7 +178,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 					If Tester = 0 Or DEFlag = 0 Then
 						DEFlag = 1
 						AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(TimeNow).Del(DECnt).Delta, StringTable.ReadString(181898)), 0, _outputState)
-						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(Seed, 0), 0, _outputState, 3)
+						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(SimulationCount, 0), 0, _outputState, 3)
 						AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, _outputState, 3)
 						PlotFrameLayout.AddBindingRules(_looks(0), _outputState)
 						PlotFrameLayout.WriteDesignNotes(PrecisionDigits, _looks(0), _outputState)
@@ -292,7 +292,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 										' and is then marked, so later looks skip it and the
 										' entries add up.
 										If PrecisionDigits = 1 Then
-											For CumCnt = 1 To Seed
+											For CumCnt = 1 To SimulationCount
 												' The second index is the look offset, TimeInterim −
 												' TimeNow, matching LoopCnt2 above. Example: with
 												' TimeNow = 2 and MaxStage = 5, looks 3, 4 and 5 are
@@ -302,7 +302,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 												End If
 											Next
 										Else
-											For CumCnt = 1 To Seed
+											For CumCnt = 1 To SimulationCount
 												If NSimType1Data(CumCnt) = 0 Then
 													If SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) > .BE.HiBndZ(TimeInterim) Then
 														NCum = NCum + 1
@@ -311,23 +311,23 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 												End If
 											Next
 										End If
-										' Seed is the iteration count, so this is a share of runs.
-										' Example: 237 of 10000 runs gives 0.0237. With Seed = 0
+										' SimulationCount is the iteration count, so this is a share of runs.
+										' Example: 237 of 10000 runs gives 0.0237. With SimulationCount = 0
 										' the loops do not run and 0 / 0 yields NaN.
-										PCum(TimeInterim) = NCum / Seed
+										PCum(TimeInterim) = NCum / SimulationCount
 									End If
 								Else
 									_rowValues(4) = ListSamples.FormatNumberValue(TenToMissing(.BE.LoBndZ(TimeInterim)), ColorScheme)
 									If TimeInterim > TimeNow Then
 										NCum = 0
 										If PrecisionDigits = 1 Then
-											For CumCnt = 1 To Seed
+											For CumCnt = 1 To SimulationCount
 												If SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) < .BE.LoBndZ(TimeInterim) Then
 													NCum = NCum + 1
 												End If
 											Next
 										Else
-											For CumCnt = 1 To Seed
+											For CumCnt = 1 To SimulationCount
 												If NSimType1Data(CumCnt) = 0 Then
 													If SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) < .BE.LoBndZ(TimeInterim) Then
 														NCum = NCum + 1
@@ -336,7 +336,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 												End If
 											Next
 										End If
-										PCum(TimeInterim) = NCum / Seed
+										PCum(TimeInterim) = NCum / SimulationCount
 									End If
 								End If
 							End With
@@ -355,7 +355,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 										NCum = 0
 										BndCumLess = 0
 										If PrecisionDigits = 1 Then
-											For CumCnt = 1 To Seed
+											For CumCnt = 1 To SimulationCount
 												If SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) > .BE.HiBndZ(TimeInterim) Then
 													' ElseIf makes the two boundaries exclusive within
 													' one look, so a run above BE is never also counted
@@ -370,7 +370,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 											' marked for the BE boundary can still be counted
 											' later for BH, and the reverse, so each column is a
 											' first-crossing rate for its own boundary only.
-											For CumCnt = 1 To Seed
+											For CumCnt = 1 To SimulationCount
 												If NSimType1Data(CumCnt) = 0 Then
 													If SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) > .BE.HiBndZ(TimeInterim) Then
 														NCum = NCum + 1
@@ -388,8 +388,8 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 												End If
 											Next
 										End If
-										PCum(TimeInterim) = NCum / Seed
-										PCumU(TimeInterim) = BndCumLess / Seed
+										PCum(TimeInterim) = NCum / SimulationCount
+										PCumU(TimeInterim) = BndCumLess / SimulationCount
 									End If
 									_rowValues(5) = FormatValue(TimeInterim, TimeNow, PCum(TimeInterim), _ratioFormat)
 									_rowValues(7) = FormatValue(TimeInterim, TimeNow, PCumU(TimeInterim), _ratioFormat)
@@ -400,7 +400,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 										NCum = 0
 										BndCumLess = 0
 										If PrecisionDigits = 1 Then
-											For CumCnt = 1 To Seed
+											For CumCnt = 1 To SimulationCount
 												If SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) < .BE.LoBndZ(TimeInterim) Then
 													NCum = NCum + 1
 												ElseIf SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) > .BH.HiBndZ(TimeInterim) Then
@@ -408,7 +408,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 												End If
 											Next
 										Else
-											For CumCnt = 1 To Seed
+											For CumCnt = 1 To SimulationCount
 												If NSimType1Data(CumCnt) = 0 Then
 													If SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) < .BE.LoBndZ(TimeInterim) Then
 														NCum = NCum + 1
@@ -423,8 +423,8 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 												End If
 											Next
 										End If
-										PCum(TimeInterim) = NCum / Seed
-										PCumU(TimeInterim) = BndCumLess / Seed
+										PCum(TimeInterim) = NCum / SimulationCount
+										PCumU(TimeInterim) = BndCumLess / SimulationCount
 									End If
 									_rowValues(5) = FormatValue(TimeInterim, TimeNow, PCum(TimeInterim), _ratioFormat)
 									_rowValues(7) = FormatValue(TimeInterim, TimeNow, PCumU(TimeInterim), _ratioFormat)
@@ -440,7 +440,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 										NCum = 0
 										NCumLess = 0
 										If PrecisionDigits = 1 Then
-											For CumCnt = 1 To Seed
+											For CumCnt = 1 To SimulationCount
 												If SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) > .BE.HiBndZ(TimeInterim) Then
 													NCum = NCum + 1
 												ElseIf SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) < .BFE.LoBndZ(TimeInterim) Then
@@ -448,7 +448,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 												End If
 											Next
 										Else
-											For CumCnt = 1 To Seed
+											For CumCnt = 1 To SimulationCount
 												' The efficacy test runs before the futility test
 												' within each look. With Binding = 0, a run that
 												' crosses BE at this look is already marked and so
@@ -477,8 +477,8 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 												End If
 											Next
 										End If
-										PCum(TimeInterim) = NCum / Seed
-										PCumLess(TimeInterim) = NCumLess / Seed
+										PCum(TimeInterim) = NCum / SimulationCount
+										PCumLess(TimeInterim) = NCumLess / SimulationCount
 									End If
 									_rowValues(5) = FormatValue(TimeInterim, TimeNow, PCum(TimeInterim), _ratioFormat)
 									_rowValues(7) = FormatValue(TimeInterim, TimeNow, PCumLess(TimeInterim), _ratioFormat)
@@ -489,7 +489,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 										NCum = 0
 										NCumLess = 0
 										If PrecisionDigits = 1 Then
-											For CumCnt = 1 To Seed
+											For CumCnt = 1 To SimulationCount
 												If SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) < .BE.LoBndZ(TimeInterim) Then
 													NCum = NCum + 1
 												ElseIf SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) > .BFE.HiBndZ(TimeInterim) Then
@@ -497,7 +497,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 												End If
 											Next
 										Else
-											For CumCnt = 1 To Seed
+											For CumCnt = 1 To SimulationCount
 												If NSimType1Data(CumCnt) = 0 Then
 													If SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) < .BE.LoBndZ(TimeInterim) Then
 														NCum = NCum + 1
@@ -516,8 +516,8 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 												End If
 											Next
 										End If
-										PCum(TimeInterim) = NCum / Seed
-										PCumLess(TimeInterim) = NCumLess / Seed
+										PCum(TimeInterim) = NCum / SimulationCount
+										PCumLess(TimeInterim) = NCumLess / SimulationCount
 									End If
 									_rowValues(5) = FormatValue(TimeInterim, TimeNow, PCum(TimeInterim), _ratioFormat)
 									_rowValues(7) = FormatValue(TimeInterim, TimeNow, PCumLess(TimeInterim), _ratioFormat)
@@ -538,7 +538,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 										BndCumLess = 0
 										BondCumLess = 0
 										If PrecisionDigits = 1 Then
-											For CumCnt = 1 To Seed
+											For CumCnt = 1 To SimulationCount
 												If SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) > .BE.HiBndZ(TimeInterim) Then
 													NCum = NCum + 1
 												ElseIf SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) < .BFE.LoBndZ(TimeInterim) Then
@@ -554,7 +554,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 												End If
 											Next
 										Else
-											For CumCnt = 1 To Seed
+											For CumCnt = 1 To SimulationCount
 												' With four boundaries there is only one marker. The
 												' order BE, then BH, then the futility pair decides
 												' which column a run lands in when it crosses more
@@ -612,10 +612,10 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 												End If
 											Next
 										End If
-										PCum(TimeInterim) = NCum / Seed
-										PCumLess(TimeInterim) = NCumLess / Seed
-										PCumU(TimeInterim) = BndCumLess / Seed
-										PCumLessU(TimeInterim) = BondCumLess / Seed
+										PCum(TimeInterim) = NCum / SimulationCount
+										PCumLess(TimeInterim) = NCumLess / SimulationCount
+										PCumU(TimeInterim) = BndCumLess / SimulationCount
+										PCumLessU(TimeInterim) = BondCumLess / SimulationCount
 									End If
 									_rowValues(5) = FormatValue(TimeInterim, TimeNow, PCum(TimeInterim), _ratioFormat)
 									_rowValues(7) = FormatValue(TimeInterim, TimeNow, PCumLess(TimeInterim), _ratioFormat)
@@ -632,7 +632,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 										BndCumLess = 0
 										BondCumLess = 0
 										If PrecisionDigits = 1 Then
-											For CumCnt = 1 To Seed
+											For CumCnt = 1 To SimulationCount
 												If SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) < .BE.LoBndZ(TimeInterim) Then
 													NCum = NCum + 1
 												ElseIf SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) > .BFE.HiBndZ(TimeInterim) Then
@@ -645,7 +645,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 												End If
 											Next
 										Else
-											For CumCnt = 1 To Seed
+											For CumCnt = 1 To SimulationCount
 												If NSimType1Data(CumCnt) = 0 Then
 													If SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) < .BE.LoBndZ(TimeInterim) Then
 														NCum = NCum + 1
@@ -695,10 +695,10 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 												End If
 											Next
 										End If
-										PCum(TimeInterim) = NCum / Seed
-										PCumLess(TimeInterim) = NCumLess / Seed
-										PCumU(TimeInterim) = BndCumLess / Seed
-										PCumLessU(TimeInterim) = BondCumLess / Seed
+										PCum(TimeInterim) = NCum / SimulationCount
+										PCumLess(TimeInterim) = NCumLess / SimulationCount
+										PCumU(TimeInterim) = BndCumLess / SimulationCount
+										PCumLessU(TimeInterim) = BondCumLess / SimulationCount
 									End If
 									_rowValues(5) = FormatValue(TimeInterim, TimeNow, PCum(TimeInterim), _ratioFormat)
 									_rowValues(7) = FormatValue(TimeInterim, TimeNow, PCumLess(TimeInterim), _ratioFormat)
@@ -718,7 +718,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 										NCum = 0
 										NCumLess = 0
 										If PrecisionDigits = 1 Then
-											For CumCnt = 1 To Seed
+											For CumCnt = 1 To SimulationCount
 												If SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) > .BE.HiBndZ(TimeInterim) Then
 													NCum = NCum + 1
 												ElseIf SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) < .BFE.LoBndZ(TimeInterim) Then
@@ -726,7 +726,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 												End If
 											Next
 										Else
-											For CumCnt = 1 To Seed
+											For CumCnt = 1 To SimulationCount
 												If NSimType1Data(CumCnt) = 0 Then
 													If SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) > .BE.HiBndZ(TimeInterim) Then
 														NCum = NCum + 1
@@ -745,8 +745,8 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 												End If
 											Next
 										End If
-										PCum(TimeInterim) = NCum / Seed
-										PCumLess(TimeInterim) = NCumLess / Seed
+										PCum(TimeInterim) = NCum / SimulationCount
+										PCumLess(TimeInterim) = NCumLess / SimulationCount
 									End If
 									_rowValues(5) = FormatValue(TimeInterim, TimeNow, PCum(TimeInterim), _ratioFormat)
 									_rowValues(7) = FormatValue(TimeInterim, TimeNow, PCumLess(TimeInterim), _ratioFormat)
@@ -757,7 +757,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 										NCum = 0
 										NCumLess = 0
 										If PrecisionDigits = 1 Then
-											For CumCnt = 1 To Seed
+											For CumCnt = 1 To SimulationCount
 												If SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) < .BE.LoBndZ(TimeInterim) Then
 													NCum = NCum + 1
 												ElseIf SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) > .BFE.HiBndZ(TimeInterim) Then
@@ -765,7 +765,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 												End If
 											Next
 										Else
-											For CumCnt = 1 To Seed
+											For CumCnt = 1 To SimulationCount
 												If NSimType1Data(CumCnt) = 0 Then
 													If SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) < .BE.LoBndZ(TimeInterim) Then
 														NCum = NCum + 1
@@ -784,8 +784,8 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 												End If
 											Next
 										End If
-										PCum(TimeInterim) = NCum / Seed
-										PCumLess(TimeInterim) = NCumLess / Seed
+										PCum(TimeInterim) = NCum / SimulationCount
+										PCumLess(TimeInterim) = NCumLess / SimulationCount
 									End If
 									_rowValues(5) = FormatValue(TimeInterim, TimeNow, PCum(TimeInterim), _ratioFormat)
 									_rowValues(7) = FormatValue(TimeInterim, TimeNow, PCumLess(TimeInterim), _ratioFormat)
@@ -808,7 +808,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 										BndCumLess = 0
 										BondCumLess = 0
 										If PrecisionDigits = 1 Then
-											For CumCnt = 1 To Seed
+											For CumCnt = 1 To SimulationCount
 												If SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) > .BE.HiBndZ(TimeInterim) Then
 													NCum = NCum + 1
 												ElseIf SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) < .BFE.LoBndZ(TimeInterim) Then
@@ -821,7 +821,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 												End If
 											Next
 										Else
-											For CumCnt = 1 To Seed
+											For CumCnt = 1 To SimulationCount
 												If NSimType1Data(CumCnt) = 0 Then
 													If SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) > .BE.HiBndZ(TimeInterim) Then
 														NCum = NCum + 1
@@ -871,10 +871,10 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 												End If
 											Next
 										End If
-										PCum(TimeInterim) = NCum / Seed
-										PCumLess(TimeInterim) = NCumLess / Seed
-										PCumU(TimeInterim) = BndCumLess / Seed
-										PCumLessU(TimeInterim) = BondCumLess / Seed
+										PCum(TimeInterim) = NCum / SimulationCount
+										PCumLess(TimeInterim) = NCumLess / SimulationCount
+										PCumU(TimeInterim) = BndCumLess / SimulationCount
+										PCumLessU(TimeInterim) = BondCumLess / SimulationCount
 									End If
 									_rowValues(5) = FormatValue(TimeInterim, TimeNow, PCum(TimeInterim), _ratioFormat)
 									_rowValues(7) = FormatValue(TimeInterim, TimeNow, PCumLess(TimeInterim), _ratioFormat)
@@ -891,7 +891,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 										BndCumLess = 0
 										BondCumLess = 0
 										If PrecisionDigits = 1 Then
-											For CumCnt = 1 To Seed
+											For CumCnt = 1 To SimulationCount
 												If SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) < .BE.LoBndZ(TimeInterim) Then
 													NCum = NCum + 1
 												ElseIf SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) > .BFE.HiBndZ(TimeInterim) Then
@@ -904,7 +904,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 												End If
 											Next
 										Else
-											For CumCnt = 1 To Seed
+											For CumCnt = 1 To SimulationCount
 												If NSimType1Data(CumCnt) = 0 Then
 													If SimPowerRes(DECnt, TimeInterim - TimeNow, CumCnt) < .BE.LoBndZ(TimeInterim) Then
 														NCum = NCum + 1
@@ -954,10 +954,10 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 												End If
 											Next
 										End If
-										PCum(TimeInterim) = NCum / Seed
-										PCumLess(TimeInterim) = NCumLess / Seed
-										PCumU(TimeInterim) = BndCumLess / Seed
-										PCumLessU(TimeInterim) = BondCumLess / Seed
+										PCum(TimeInterim) = NCum / SimulationCount
+										PCumLess(TimeInterim) = NCumLess / SimulationCount
+										PCumU(TimeInterim) = BndCumLess / SimulationCount
+										PCumLessU(TimeInterim) = BondCumLess / SimulationCount
 									End If
 									_rowValues(5) = FormatValue(TimeInterim, TimeNow, PCum(TimeInterim), _ratioFormat)
 									_rowValues(7) = FormatValue(TimeInterim, TimeNow, PCumLess(TimeInterim), _ratioFormat)

@@ -107,7 +107,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 	Private ItemCount As Integer
 	Private RevisionNumber As Integer
 	Private Retries As Integer
-	Private Seed As Integer
+	Private SimulationCount As Integer
 	Private Flags As Integer
 	Private PanelObjects() As Reporting.Reporting2.PanelObjType
 	Private _rowValues As Object()

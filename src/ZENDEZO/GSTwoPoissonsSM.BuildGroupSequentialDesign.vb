@@ -110,10 +110,10 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
             _showTotals = CInt(PanelObjects(178).V(0))
             _showFooter = CInt(PanelObjects(312).V(0))
         End If
-        _startIndex = CInt(PanelObjects(320).V(0))
+        _simulationCount = CInt(PanelObjects(320).V(0))
         ' Any start index below 2, including 0 and negative values, is replaced by 1000.
-        If _startIndex < 2 Then
-            _startIndex = 1000
+        If _simulationCount < 2 Then
+            _simulationCount = 1000
         End If
         _fontSize = CInt(PanelObjects(321).V(0))
 

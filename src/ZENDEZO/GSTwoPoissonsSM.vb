@@ -124,7 +124,7 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
     Private _retryCount As Integer
     Private _maxIterations As Integer
     Private _stepCount As Integer
-    Private _startIndex As Integer
+    Private _simulationCount As Integer
     Private _endIndex As Integer
     Private PanelObjects As Reporting.Reporting2.PanelObjType()
     Private _row As Object()

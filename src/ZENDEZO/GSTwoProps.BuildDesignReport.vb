@@ -7,7 +7,7 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class GSTwoProps
    ''' <summary>
    ''' Builds one report block per enabled difference. While looks remain (iMainStart &lt; Size), it
-   ''' simulates _tickCount paths from the data observed at look iMainStart to the final look. For
+   ''' simulates _simulationCount paths from the data observed at look iMainStart to the final look. For
    ''' every look it shows sample sizes, boundaries and crossing proportions. Otherwise it writes
    ''' only a header with the final observed proportions. CurrentRow is reset per difference and
    ''' returns the row count of the last one written.
@@ -56,21 +56,21 @@ Partial Public NotInheritable Class GSTwoProps
 
          ' GSPow is indexed by (difference, look minus iMainStart, path), and index 0 of each
          ' dimension is unused. With iMainStart 2 and Size 5, looks 3, 4 and 5 sit at 1, 2 and 3.
-         ' It holds (NumDels+1)(Size-iMainStart+1)(_tickCount+1) doubles. For example, 2
+         ' It holds (NumDels+1)(Size-iMainStart+1)(_simulationCount+1) doubles. For example, 2
          ' differences, 4 remaining looks and 100000 paths need about 1.5 million doubles, some 12
          ' MB.
-         ReDim GSPow(_looks(0).NumDels, Size - iMainStart, _tickCount)
+         ReDim GSPow(_looks(0).NumDels, Size - iMainStart, _simulationCount)
          For j = 1 To _looks(0).NumDels
             ' GoTo JLoop jumps to just before Next j and skips a difference: 1 when DelDesignFlag
             ' is 0, 2 when DelDataFlag is 0. The report loop below applies the same test, so GSPow
             ' entries for a skipped difference are never read.
             If (j = 1) And (_looks(0).DelDesignFlag = 0) Then GoTo JLoop
             If (j = 2) And (_looks(0).DelDataFlag = 0) Then GoTo JLoop
-            For A = 1 To _tickCount
+            For A = 1 To _simulationCount
                ' A progress note is shown only every 1000th path; with fewer than 1000 paths
                ' nothing is printed.
                If A Mod 1000 = 0 Then
-                  StyleMapper.AppendLine(PanelForm.RichTextBox_Notes, StringTable.ReadString(1124510) & A.ToString() & StringTable.ReadString(49839) & _tickCount.ToString() & StringTable.ReadString(37224))
+                  StyleMapper.AppendLine(PanelForm.RichTextBox_Notes, StringTable.ReadString(1124510) & A.ToString() & StringTable.ReadString(49839) & _simulationCount.ToString() & StringTable.ReadString(37224))
                End If
                ' Each path is filled to the final sample size once and reused for every remaining
                ' look. A path's statistics at successive looks therefore come from the same draws.
@@ -142,7 +142,7 @@ JLoop:
                ' 1 start unflagged for difference 2. They are allocated only when _rowSpacing is
                ' 0, yet every branch that reads them runs whenever _rowSpacing is not 1. So 0 and
                ' 1 are the only values this method handles.
-               ReDim particip(_tickCount), particip1(_tickCount), particip2(_tickCount), particip3(_tickCount)
+               ReDim particip(_simulationCount), particip1(_simulationCount), particip2(_simulationCount), particip3(_simulationCount)
             End If
             ' Reset per difference. Rows for looks already done (kk <= iMainStart) keep 0, because
             ' no paths were simulated for them.
@@ -154,7 +154,7 @@ JLoop:
                If (CurrentRow = 0) Or (JPCur = 0) Then
                   JPCur = 1
                   AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(iMainStart).Del(j).Delta, StringTable.ReadString(181898)), 0, Output)
-                  AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_tickCount, 0), 0, Output, 3)
+                  AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_simulationCount, 0), 0, Output, 3)
                   AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, Output, 3)
                   PlotFrameLayout.AddBindingRules(_looks(0), Output)
                   PlotFrameLayout.WriteDesignNotes(_rowSpacing, _looks(0), Output)
@@ -267,7 +267,7 @@ JLoop:
                               ' beyond the boundary at several looks counts at each of them, so
                               ' the row values need not add up to a probability.
                               If _rowSpacing = 1 Then
-                                 For A = 1 To _tickCount
+                                 For A = 1 To _simulationCount
                                     If GSPow(j, kk - iMainStart, A) > .BE.HiBndZ(kk) Then Nn += 1
                                  Next A
                               Else
@@ -278,7 +278,7 @@ JLoop:
                                  ' paths: 500 first cross at look 3; at look 4, 200 of those are
                                  ' still above and 300 new ones cross. Look 4 shows 300/10000 =
                                  ' 0.03 here, but 500/10000 = 0.05 when _rowSpacing is 1.
-                                 For A = 1 To _tickCount
+                                 For A = 1 To _simulationCount
                                     If particip(A) = 0 Then
                                        If GSPow(j, kk - iMainStart, A) > .BE.HiBndZ(kk) Then
                                           Nn += 1
@@ -288,21 +288,21 @@ JLoop:
                                  Next A
                               End If
                               ' The proportion is of all paths, not of those still running: 250
-                              ' crossings out of 10000 paths give 0.025. With _tickCount 0 the
+                              ' crossings out of 10000 paths give 0.025. With _simulationCount 0 the
                               ' loops are skipped and 0/0 gives NaN rather than an exception,
                               ' since / works in Double.
-                              PowE(kk) = Nn / _tickCount
+                              PowE(kk) = Nn / _simulationCount
                            End If
                         Else
                            RowBuffer(4) = ListSamples.FormatNumberValue(TenToMissing(.BE.LoBndZ(kk)), _commentText)
                            If kk > iMainStart Then
                               Nn = 0
                               If _rowSpacing = 1 Then
-                                 For A = 1 To _tickCount
+                                 For A = 1 To _simulationCount
                                     If GSPow(j, kk - iMainStart, A) < .BE.LoBndZ(kk) Then Nn += 1
                                  Next A
                               Else
-                                 For A = 1 To _tickCount
+                                 For A = 1 To _simulationCount
                                     If particip(A) = 0 Then
                                        If GSPow(j, kk - iMainStart, A) < .BE.LoBndZ(kk) Then
                                           Nn += 1
@@ -311,7 +311,7 @@ JLoop:
                                     End If
                                  Next A
                               End If
-                              PowE(kk) = Nn / _tickCount
+                              PowE(kk) = Nn / _simulationCount
                            End If
                         End If
                      End With
@@ -329,7 +329,7 @@ JLoop:
                               ' The ElseIf means a path above BE.HiBndZ is not also tested against
                               ' BH.LoBndZ at the same look.
                               If _rowSpacing = 1 Then
-                                 For A = 1 To _tickCount
+                                 For A = 1 To _simulationCount
                                     If GSPow(j, kk - iMainStart, A) > .BE.HiBndZ(kk) Then
                                        Nn += 1
                                     ElseIf GSPow(j, kk - iMainStart, A) < .BH.LoBndZ(kk) Then
@@ -340,7 +340,7 @@ JLoop:
                                  ' particip and particip1 are separate, so a path already counted
                                  ' on BE can still be counted later on BH, and the reverse. Each
                                  ' column is a first-crossing probability for its own boundary.
-                                 For A = 1 To _tickCount
+                                 For A = 1 To _simulationCount
                                     If particip(A) = 0 Then
                                        If GSPow(j, kk - iMainStart, A) > .BE.HiBndZ(kk) Then
                                           Nn += 1
@@ -355,8 +355,8 @@ JLoop:
                                     End If
                                  Next A
                               End If
-                              PowE(kk) = Nn / _tickCount
-                              PowH(kk) = Nn1 / _tickCount
+                              PowE(kk) = Nn / _simulationCount
+                              PowH(kk) = Nn1 / _simulationCount
                            End If
                            RowBuffer(5) = FormatCell(kk, iMainStart, PowE(kk), PropsActFormat)
                            RowBuffer(7) = FormatCell(kk, iMainStart, PowH(kk), PropsActFormat)
@@ -367,7 +367,7 @@ JLoop:
                               Nn = 0 'Counts paths rejects left boundary
                               Nn1 = 0 'Counts paths rejects right boundary
                               If _rowSpacing = 1 Then
-                                 For A = 1 To _tickCount
+                                 For A = 1 To _simulationCount
                                     If GSPow(j, kk - iMainStart, A) < .BE.LoBndZ(kk) Then
                                        Nn += 1
                                     ElseIf GSPow(j, kk - iMainStart, A) > .BH.HiBndZ(kk) Then
@@ -375,7 +375,7 @@ JLoop:
                                     End If
                                  Next A
                               Else
-                                 For A = 1 To _tickCount
+                                 For A = 1 To _simulationCount
                                     If particip(A) = 0 Then
                                        If GSPow(j, kk - iMainStart, A) < .BE.LoBndZ(kk) Then
                                           Nn += 1
@@ -390,8 +390,8 @@ JLoop:
                                     End If
                                  Next A
                               End If
-                              PowE(kk) = Nn / _tickCount
-                              PowH(kk) = Nn1 / _tickCount
+                              PowE(kk) = Nn / _simulationCount
+                              PowH(kk) = Nn1 / _simulationCount
                            End If
                            RowBuffer(5) = FormatCell(kk, iMainStart, PowE(kk), PropsActFormat)
                            RowBuffer(7) = FormatCell(kk, iMainStart, PowH(kk), PropsActFormat)
@@ -407,7 +407,7 @@ JLoop:
                               Nn = 0 'Counts paths rejects right boundary
                               Nn0 = 0 'Counts paths rejects left boundary
                               If _rowSpacing = 1 Then
-                                 For A = 1 To _tickCount
+                                 For A = 1 To _simulationCount
                                     If GSPow(j, kk - iMainStart, A) > .BE.HiBndZ(kk) Then
                                        Nn += 1
                                     ElseIf GSPow(j, kk - iMainStart, A) < .BFE.LoBndZ(kk) Then
@@ -415,7 +415,7 @@ JLoop:
                                     End If
                                  Next A
                               Else
-                                 For A = 1 To _tickCount
+                                 For A = 1 To _simulationCount
                                     If particip(A) = 0 Then
                                        If GSPow(j, kk - iMainStart, A) > .BE.HiBndZ(kk) Then
                                           Nn += 1
@@ -440,8 +440,8 @@ JLoop:
                                     End If
                                  Next A
                               End If
-                              PowE(kk) = Nn / _tickCount
-                              PowFE(kk) = Nn0 / _tickCount
+                              PowE(kk) = Nn / _simulationCount
+                              PowFE(kk) = Nn0 / _simulationCount
                            End If
                            RowBuffer(5) = FormatCell(kk, iMainStart, PowE(kk), PropsActFormat)
                            RowBuffer(7) = FormatCell(kk, iMainStart, PowFE(kk), PropsActFormat)
@@ -452,7 +452,7 @@ JLoop:
                               Nn = 0 'Counts paths rejects left boundary
                               Nn0 = 0 'Counts paths rejects right boundary
                               If _rowSpacing = 1 Then
-                                 For A = 1 To _tickCount
+                                 For A = 1 To _simulationCount
                                     If GSPow(j, kk - iMainStart, A) < .BE.LoBndZ(kk) Then
                                        Nn += 1
                                     ElseIf GSPow(j, kk - iMainStart, A) > .BFE.HiBndZ(kk) Then
@@ -460,7 +460,7 @@ JLoop:
                                     End If
                                  Next A
                               Else
-                                 For A = 1 To _tickCount
+                                 For A = 1 To _simulationCount
                                     If particip(A) = 0 Then
                                        If GSPow(j, kk - iMainStart, A) < .BE.LoBndZ(kk) Then
                                           Nn += 1
@@ -479,8 +479,8 @@ JLoop:
                                     End If
                                  Next A
                               End If
-                              PowE(kk) = Nn / _tickCount
-                              PowFE(kk) = Nn0 / _tickCount
+                              PowE(kk) = Nn / _simulationCount
+                              PowFE(kk) = Nn0 / _simulationCount
                            End If
                            RowBuffer(5) = FormatCell(kk, iMainStart, PowE(kk), PropsActFormat)
                            RowBuffer(7) = FormatCell(kk, iMainStart, PowFE(kk), PropsActFormat)
@@ -505,7 +505,7 @@ JLoop:
                               ' at the same look. Within a pair the ElseIf tests the outer bound
                               ' only when the inner one was not crossed.
                               If _rowSpacing = 1 Then
-                                 For A = 1 To _tickCount
+                                 For A = 1 To _simulationCount
                                     If GSPow(j, kk - iMainStart, A) > .BE.HiBndZ(kk) Then
                                        Nn += 1
                                     ElseIf GSPow(j, kk - iMainStart, A) < .BFE.LoBndZ(kk) Then
@@ -518,7 +518,7 @@ JLoop:
                                     End If
                                  Next A
                               Else
-                                 For A = 1 To _tickCount
+                                 For A = 1 To _simulationCount
                                     If particip(A) = 0 Then
                                        If GSPow(j, kk - iMainStart, A) > .BE.HiBndZ(kk) Then
                                           Nn += 1
@@ -576,10 +576,10 @@ JLoop:
                                     End If
                                  Next A
                               End If
-                              PowE(kk) = Nn / _tickCount
-                              PowFE(kk) = Nn0 / _tickCount
-                              PowH(kk) = Nn1 / _tickCount
-                              PowFH(kk) = Nn2 / _tickCount
+                              PowE(kk) = Nn / _simulationCount
+                              PowFE(kk) = Nn0 / _simulationCount
+                              PowH(kk) = Nn1 / _simulationCount
+                              PowFH(kk) = Nn2 / _simulationCount
                            End If
                            RowBuffer(5) = FormatCell(kk, iMainStart, PowE(kk), PropsActFormat)
                            RowBuffer(7) = FormatCell(kk, iMainStart, PowFE(kk), PropsActFormat)
@@ -596,7 +596,7 @@ JLoop:
                               Nn1 = 0 'Counts paths rejects rt boundary
                               Nn2 = 0 'Counts paths rejects left outer bndry
                               If _rowSpacing = 1 Then
-                                 For A = 1 To _tickCount
+                                 For A = 1 To _simulationCount
                                     If GSPow(j, kk - iMainStart, A) < .BE.LoBndZ(kk) Then
                                        Nn += 1
                                     ElseIf GSPow(j, kk - iMainStart, A) > .BFE.HiBndZ(kk) Then
@@ -612,7 +612,7 @@ JLoop:
                                  ' Mirror of the branch above with directions swapped. BE and BFH
                                  ' are lower bounds here; BFE and BH are upper bounds. The order
                                  ' of tests and the retiring rules are the same.
-                                 For A = 1 To _tickCount
+                                 For A = 1 To _simulationCount
                                     If particip(A) = 0 Then
                                        If GSPow(j, kk - iMainStart, A) < .BE.LoBndZ(kk) Then
                                           Nn += 1
@@ -662,10 +662,10 @@ JLoop:
                                     End If
                                  Next A
                               End If
-                              PowE(kk) = Nn / _tickCount
-                              PowFE(kk) = Nn0 / _tickCount
-                              PowH(kk) = Nn1 / _tickCount
-                              PowFH(kk) = Nn2 / _tickCount
+                              PowE(kk) = Nn / _simulationCount
+                              PowFE(kk) = Nn0 / _simulationCount
+                              PowH(kk) = Nn1 / _simulationCount
+                              PowFH(kk) = Nn2 / _simulationCount
                            End If
                            RowBuffer(5) = FormatCell(kk, iMainStart, PowE(kk), PropsActFormat)
                            RowBuffer(7) = FormatCell(kk, iMainStart, PowFE(kk), PropsActFormat)
@@ -685,7 +685,7 @@ JLoop:
                               Nn = 0 'Counts paths rejects right boundary
                               Nn0 = 0 'Counts paths rejects left boundary
                               If _rowSpacing = 1 Then
-                                 For A = 1 To _tickCount
+                                 For A = 1 To _simulationCount
                                     If GSPow(j, kk - iMainStart, A) > .BE.HiBndZ(kk) Then
                                        Nn += 1
                                     ElseIf GSPow(j, kk - iMainStart, A) < .BFE.LoBndZ(kk) Then
@@ -693,7 +693,7 @@ JLoop:
                                     End If
                                  Next A
                               Else
-                                 For A = 1 To _tickCount
+                                 For A = 1 To _simulationCount
                                     If particip(A) = 0 Then
                                        If GSPow(j, kk - iMainStart, A) > .BE.HiBndZ(kk) Then
                                           Nn += 1
@@ -712,8 +712,8 @@ JLoop:
                                     End If
                                  Next A
                               End If
-                              PowE(kk) = Nn / _tickCount
-                              PowFE(kk) = Nn0 / _tickCount
+                              PowE(kk) = Nn / _simulationCount
+                              PowFE(kk) = Nn0 / _simulationCount
                            End If
                            RowBuffer(5) = FormatCell(kk, iMainStart, PowE(kk), PropsActFormat)
                            RowBuffer(7) = FormatCell(kk, iMainStart, PowFE(kk), PropsActFormat)
@@ -724,7 +724,7 @@ JLoop:
                               Nn = 0 'Counts paths rejects left boundary
                               Nn0 = 0 'Counts paths rejects right boundary
                               If _rowSpacing = 1 Then
-                                 For A = 1 To _tickCount
+                                 For A = 1 To _simulationCount
                                     If GSPow(j, kk - iMainStart, A) < .BE.LoBndZ(kk) Then
                                        Nn += 1
                                     ElseIf GSPow(j, kk - iMainStart, A) > .BFE.HiBndZ(kk) Then
@@ -732,7 +732,7 @@ JLoop:
                                     End If
                                  Next A
                               Else
-                                 For A = 1 To _tickCount
+                                 For A = 1 To _simulationCount
                                     If particip(A) = 0 Then
                                        If GSPow(j, kk - iMainStart, A) < .BE.LoBndZ(kk) Then
                                           Nn += 1
@@ -751,8 +751,8 @@ JLoop:
                                     End If
                                  Next A
                               End If
-                              PowE(kk) = Nn / _tickCount
-                              PowFE(kk) = Nn0 / _tickCount
+                              PowE(kk) = Nn / _simulationCount
+                              PowFE(kk) = Nn0 / _simulationCount
                            End If
                            RowBuffer(5) = FormatCell(kk, iMainStart, PowE(kk), PropsActFormat)
                            RowBuffer(7) = FormatCell(kk, iMainStart, PowFE(kk), PropsActFormat)
@@ -775,7 +775,7 @@ JLoop:
                               Nn1 = 0 'Counts paths rejects lf boundary
                               Nn2 = 0 'Counts paths rejects rt outer bndry
                               If _rowSpacing = 1 Then
-                                 For A = 1 To _tickCount
+                                 For A = 1 To _simulationCount
                                     If GSPow(j, kk - iMainStart, A) > .BE.HiBndZ(kk) Then
                                        Nn += 1
                                     ElseIf GSPow(j, kk - iMainStart, A) < .BFE.LoBndZ(kk) Then
@@ -788,7 +788,7 @@ JLoop:
                                     End If
                                  Next A
                               Else
-                                 For A = 1 To _tickCount
+                                 For A = 1 To _simulationCount
                                     If particip(A) = 0 Then
                                        If GSPow(j, kk - iMainStart, A) > .BE.HiBndZ(kk) Then
                                           Nn += 1
@@ -835,10 +835,10 @@ JLoop:
                                     End If
                                  Next A
                               End If
-                              PowE(kk) = Nn / _tickCount
-                              PowFE(kk) = Nn0 / _tickCount
-                              PowH(kk) = Nn1 / _tickCount
-                              PowFH(kk) = Nn2 / _tickCount
+                              PowE(kk) = Nn / _simulationCount
+                              PowFE(kk) = Nn0 / _simulationCount
+                              PowH(kk) = Nn1 / _simulationCount
+                              PowFH(kk) = Nn2 / _simulationCount
                            End If
                            RowBuffer(5) = FormatCell(kk, iMainStart, PowE(kk), PropsActFormat)
                            RowBuffer(7) = FormatCell(kk, iMainStart, PowFE(kk), PropsActFormat)
@@ -855,7 +855,7 @@ JLoop:
                               Nn1 = 0 'Counts paths rejects rt boundary
                               Nn2 = 0 'Counts paths rejects left outer bndry
                               If _rowSpacing = 1 Then
-                                 For A = 1 To _tickCount
+                                 For A = 1 To _simulationCount
                                     If GSPow(j, kk - iMainStart, A) < .BE.LoBndZ(kk) Then
                                        Nn += 1
                                     ElseIf GSPow(j, kk - iMainStart, A) > .BFE.HiBndZ(kk) Then
@@ -868,7 +868,7 @@ JLoop:
                                     End If
                                  Next A
                               Else
-                                 For A = 1 To _tickCount
+                                 For A = 1 To _simulationCount
                                     If particip(A) = 0 Then
                                        If GSPow(j, kk - iMainStart, A) < .BE.LoBndZ(kk) Then
                                           Nn += 1
@@ -915,10 +915,10 @@ JLoop:
                                     End If
                                  Next A
                               End If
-                              PowE(kk) = Nn / _tickCount
-                              PowFE(kk) = Nn0 / _tickCount
-                              PowH(kk) = Nn1 / _tickCount
-                              PowFH(kk) = Nn2 / _tickCount
+                              PowE(kk) = Nn / _simulationCount
+                              PowFE(kk) = Nn0 / _simulationCount
+                              PowH(kk) = Nn1 / _simulationCount
+                              PowFH(kk) = Nn2 / _simulationCount
                            End If
                            RowBuffer(5) = FormatCell(kk, iMainStart, PowE(kk), PropsActFormat)
                            RowBuffer(7) = FormatCell(kk, iMainStart, PowFE(kk), PropsActFormat)

@@ -109,9 +109,9 @@ Namespace ZENDEZO
                 _showIndex = _panelObjects(312).V(0)
             End If
 
-            _tickCount = _panelObjects(320).V(0)
+            _simulationCount = _panelObjects(320).V(0)
             ' Values below 2 are replaced by 1000.
-            If _tickCount < 2 Then _tickCount = 1000
+            If _simulationCount < 2 Then _simulationCount = 1000
             _rowSpacing = _panelObjects(321).V(0)
             _showHeader = _panelObjects(302).V(0)
             _showBody = _panelObjects(303).V(0)

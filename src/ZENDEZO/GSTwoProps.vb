@@ -98,7 +98,7 @@ Partial Public NotInheritable Class GSTwoProps
         Private _minRows As Integer
         Private _sectionCount As Integer
         Private _rulerCount As Integer
-        Private _tickCount As Integer
+        Private _simulationCount As Integer
         Private _ticksPerInch As Integer
         Private _panelObjects As Reporting.Reporting2.PanelObjType()
         Private _visibleRows As Integer

@@ -92,9 +92,9 @@ Namespace ZENDEZO
                 _withNotes = _panelObjects(312).V(0)
             End If
 
-            Repeats = _panelObjects(320).V(0)
+            SimulationCount = _panelObjects(320).V(0)
             ' A repeat count of 0, 1 or below falls back to 1000.
-            If Repeats < 2 Then Repeats = 1000
+            If SimulationCount < 2 Then SimulationCount = 1000
             Offset = _panelObjects(321).V(0)
             _withTitleBlockA = _panelObjects(302).V(0)
             _withLookBlock = _panelObjects(303).V(0)

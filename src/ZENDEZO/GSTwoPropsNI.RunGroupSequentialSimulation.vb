@@ -47,9 +47,9 @@ Partial Public NotInheritable Class GSTwoPropsNI
 			Next K
 
 			' Holds one cell per scenario, remaining look and replicate; index 0 of each dimension
-			' is unused. With NumDels = 2, three remaining looks and Repeats = 10000, it holds 3 *
+			' is unused. With NumDels = 2, three remaining looks and SimulationCount = 10000, it holds 3 *
 			' 4 * 10001 = 120012 doubles, about 960 KB.
-			ReDim X1ba(_looks(0).NumDels, EntryCount - OnePropCount, Repeats)
+			ReDim X1ba(_looks(0).NumDels, EntryCount - OnePropCount, SimulationCount)
 
 			For L = 1 To _looks(0).NumDels
 				' Scenario 1 runs only when DelDesignFlag is set and scenario 2 only when
@@ -57,11 +57,11 @@ Partial Public NotInheritable Class GSTwoPropsNI
 				' one in the reporting loop, or the tallies would read a slice left at zero.
 				If L = 1 And _looks(0).DelDesignFlag = 0 Then Continue For
 				If L = 2 And _looks(0).DelDataFlag = 0 Then Continue For
-				For Sim = 1 To Repeats
-					' A progress note is written every 1000 replicates. With Repeats below 1000,
+				For Sim = 1 To SimulationCount
+					' A progress note is written every 1000 replicates. With SimulationCount below 1000,
 					' nothing is written.
 					If (Sim Mod 1000 = 0) Then
-						StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, StringTable.ReadString(1124510) & Sim.ToString() & StringTable.ReadString(49839) & Repeats.ToString() & StringTable.ReadString(37224))
+						StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, StringTable.ReadString(1124510) & Sim.ToString() & StringTable.ReadString(49839) & SimulationCount.ToString() & StringTable.ReadString(37224))
 					End If
 					' X1 and X2 are 1-based and sized for the final look. Positions 1..M1b copy
 					' the observed outcomes and the rest are drawn fresh. With M1b = 40 and N1b =
@@ -131,10 +131,10 @@ Partial Public NotInheritable Class GSTwoPropsNI
 				' 1. When Offset is 0 they are reallocated as zeros for each scenario, so stops
 				' from one scenario do not carry into the next.
 				If Offset = 0 Then
-					ReDim StopFlag(Repeats)
-					ReDim ReverseFlag(Repeats)
-					ReDim NullFlag(Repeats)
-					ReDim AltFlag(Repeats)
+					ReDim StopFlag(SimulationCount)
+					ReDim ReverseFlag(SimulationCount)
+					ReDim NullFlag(SimulationCount)
+					ReDim AltFlag(SimulationCount)
 				End If
 				' Rates are indexed by look. Entries for observed looks (Look <= OnePropCount) are
 				' never computed and stay 0.
@@ -149,7 +149,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
 					If PrintTable2Var = 0 Or HeaderDone = 0 Then
 						HeaderDone = 1
 						AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(OnePropCount).Del(L).Delta, StringTable.ReadString(181898)), 0, Report)
-						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(Repeats, 0), 0, Report, 3)
+						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(SimulationCount, 0), 0, Report, 3)
 						AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, Report, 3)
 						PlotFrameLayout.AddBindingRules(_looks(0), Report)
 						PlotFrameLayout.WriteDesignNotes(Offset, _looks(0), Report)
@@ -266,13 +266,13 @@ Partial Public NotInheritable Class GSTwoPropsNI
 										' first crossing, so the per-look rates add up to the
 										' share of replicates that stopped.
 										If Offset = 1 Then
-											For Rep = 1 To Repeats
+											For Rep = 1 To SimulationCount
 												If X1ba(L, Look - OnePropCount, Rep) > .BE.HiBndZ(Look) Then
 													AltCount = AltCount + 1
 												End If
 											Next Rep
 										Else
-											For Rep = 1 To Repeats
+											For Rep = 1 To SimulationCount
 												If StopFlag(Rep) = 0 Then
 													If X1ba(L, Look - OnePropCount, Rep) > .BE.HiBndZ(Look) Then
 														AltCount = AltCount + 1
@@ -281,9 +281,9 @@ Partial Public NotInheritable Class GSTwoPropsNI
 												End If
 											Next Rep
 										End If
-										' Repeats must be positive. With Repeats = 0 the rate is 0
+										' SimulationCount must be positive. With SimulationCount = 0 the rate is 0
 										' / 0, which gives NaN rather than an error.
-										DidRejectAltRates(Look) = AltCount / Repeats
+										DidRejectAltRates(Look) = AltCount / SimulationCount
 									End If
 								Else
 									RowBuffer(4) = ListSamples.FormatNumberValue(TenToMissing(.BE.LoBndZ(Look)), Subtitle)
@@ -291,13 +291,13 @@ Partial Public NotInheritable Class GSTwoPropsNI
 										'Compute Proability P1 - P2 > NIM (NOT!) when lowend is NIM and 1>2 better
 										AltCount = 0
 										If Offset = 1 Then
-											For Rep = 1 To Repeats
+											For Rep = 1 To SimulationCount
 												If X1ba(L, Look - OnePropCount, Rep) < .BE.LoBndZ(Look) Then
 													AltCount = AltCount + 1
 												End If
 											Next Rep
 										Else
-											For Rep = 1 To Repeats
+											For Rep = 1 To SimulationCount
 												If StopFlag(Rep) = 0 Then
 													If X1ba(L, Look - OnePropCount, Rep) < .BE.LoBndZ(Look) Then
 														AltCount = AltCount + 1
@@ -306,7 +306,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
 												End If
 											Next Rep
 										End If
-										DidRejectAltRates(Look) = AltCount / Repeats
+										DidRejectAltRates(Look) = AltCount / SimulationCount
 									End If
 								End If
 							End With
@@ -325,7 +325,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
 										AltCount = 0
 										NullCount = 0
 										If Offset = 1 Then
-											For Rep = 1 To Repeats
+											For Rep = 1 To SimulationCount
 												If X1ba(L, Look - OnePropCount, Rep) > .BE.HiBndZ(Look) Then
 													' The ElseIf counts a replicate as reversal at a
 													' look only when it did not cross efficacy at that
@@ -340,7 +340,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
 											' replicate can be counted once for efficacy and once
 											' for reversal, at the same look or at different
 											' looks, and neither crossing stops the other.
-											For Rep = 1 To Repeats
+											For Rep = 1 To SimulationCount
 												If StopFlag(Rep) = 0 Then
 													If X1ba(L, Look - OnePropCount, Rep) > .BE.HiBndZ(Look) Then
 														AltCount = AltCount + 1
@@ -356,8 +356,8 @@ Partial Public NotInheritable Class GSTwoPropsNI
 												End If
 											Next Rep
 										End If
-										DidRejectAltRates(Look) = AltCount / Repeats
-										DidRejectNullRates(Look) = NullCount / Repeats
+										DidRejectAltRates(Look) = AltCount / SimulationCount
+										DidRejectNullRates(Look) = NullCount / SimulationCount
 									End If
 									RowBuffer(5) = FormatValue(Look, OnePropCount, DidRejectAltRates(Look), PropsFormat)
 									RowBuffer(7) = FormatValue(Look, OnePropCount, DidRejectNullRates(Look), PropsFormat)
@@ -371,7 +371,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
 										AltCount = 0
 										NullCount = 0
 										If Offset = 1 Then
-											For Rep = 1 To Repeats
+											For Rep = 1 To SimulationCount
 												If X1ba(L, Look - OnePropCount, Rep) < .BE.LoBndZ(Look) Then
 													AltCount = AltCount + 1
 												ElseIf X1ba(L, Look - OnePropCount, Rep) > .BH.HiBndZ(Look) Then
@@ -379,7 +379,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
 												End If
 											Next Rep
 										Else
-											For Rep = 1 To Repeats
+											For Rep = 1 To SimulationCount
 												If StopFlag(Rep) = 0 Then
 													If X1ba(L, Look - OnePropCount, Rep) < .BE.LoBndZ(Look) Then
 														AltCount = AltCount + 1
@@ -394,8 +394,8 @@ Partial Public NotInheritable Class GSTwoPropsNI
 												End If
 											Next Rep
 										End If
-										DidRejectAltRates(Look) = AltCount / Repeats
-										DidRejectNullRates(Look) = NullCount / Repeats
+										DidRejectAltRates(Look) = AltCount / SimulationCount
+										DidRejectNullRates(Look) = NullCount / SimulationCount
 									End If
 									RowBuffer(5) = FormatValue(Look, OnePropCount, DidRejectAltRates(Look), PropsFormat)
 									RowBuffer(7) = FormatValue(Look, OnePropCount, DidRejectNullRates(Look), PropsFormat)
@@ -411,7 +411,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
 										AltCount = 0
 										FutilCount = 0
 										If Offset = 1 Then
-											For Rep = 1 To Repeats
+											For Rep = 1 To SimulationCount
 												If X1ba(L, Look - OnePropCount, Rep) > .BE.HiBndZ(Look) Then
 													AltCount = AltCount + 1
 												ElseIf X1ba(L, Look - OnePropCount, Rep) < .BFE.LoBndZ(Look) Then
@@ -419,7 +419,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
 												End If
 											Next Rep
 										Else 'NIM so count only once
-											For Rep = 1 To Repeats
+											For Rep = 1 To SimulationCount
 												If StopFlag(Rep) = 0 Then
 													If X1ba(L, Look - OnePropCount, Rep) > .BE.HiBndZ(Look) Then
 														AltCount = AltCount + 1
@@ -445,8 +445,8 @@ Partial Public NotInheritable Class GSTwoPropsNI
 												End If
 											Next Rep
 										End If
-										DidRejectAltRates(Look) = AltCount / Repeats
-										FutilityRates(Look) = FutilCount / Repeats
+										DidRejectAltRates(Look) = AltCount / SimulationCount
+										FutilityRates(Look) = FutilCount / SimulationCount
 									End If
 									RowBuffer(5) = FormatValue(Look, OnePropCount, DidRejectAltRates(Look), PropsFormat)
 									RowBuffer(7) = FormatValue(Look, OnePropCount, FutilityRates(Look), PropsFormat)
@@ -457,7 +457,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
 										AltCount = 0
 										FutilCount = 0
 										If Offset = 1 Then
-											For Rep = 1 To Repeats
+											For Rep = 1 To SimulationCount
 												If X1ba(L, Look - OnePropCount, Rep) < .BE.LoBndZ(Look) Then
 													AltCount = AltCount + 1
 												ElseIf X1ba(L, Look - OnePropCount, Rep) > .BFE.HiBndZ(Look) Then
@@ -465,7 +465,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
 												End If
 											Next Rep
 										Else
-											For Rep = 1 To Repeats
+											For Rep = 1 To SimulationCount
 												If StopFlag(Rep) = 0 Then
 													If X1ba(L, Look - OnePropCount, Rep) < .BE.LoBndZ(Look) Then
 														AltCount = AltCount + 1
@@ -484,8 +484,8 @@ Partial Public NotInheritable Class GSTwoPropsNI
 												End If
 											Next Rep
 										End If
-										DidRejectAltRates(Look) = AltCount / Repeats
-										FutilityRates(Look) = FutilCount / Repeats
+										DidRejectAltRates(Look) = AltCount / SimulationCount
+										FutilityRates(Look) = FutilCount / SimulationCount
 									End If
 									RowBuffer(5) = FormatValue(Look, OnePropCount, DidRejectAltRates(Look), PropsFormat)
 									RowBuffer(7) = FormatValue(Look, OnePropCount, FutilityRates(Look), PropsFormat)
@@ -512,7 +512,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
 										' form two separate pairs. Within each pair the first test
 										' wins, and the pairs do not affect each other.
 										If Offset = 1 Then
-											For Rep = 1 To Repeats
+											For Rep = 1 To SimulationCount
 												If X1ba(L, Look - OnePropCount, Rep) > .BE.HiBndZ(Look) Then
 													AltCount = AltCount + 1
 												ElseIf X1ba(L, Look - OnePropCount, Rep) < .BFE.LoBndZ(Look) Then
@@ -530,7 +530,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
 											' replicates not yet stopped. A replicate crossing
 											' several boundaries in one look is assigned to the
 											' first in this order.
-											For Rep = 1 To Repeats
+											For Rep = 1 To SimulationCount
 												If StopFlag(Rep) = 0 Then
 													If X1ba(L, Look - OnePropCount, Rep) > .BE.HiBndZ(Look) Then
 														AltCount = AltCount + 1
@@ -584,10 +584,10 @@ Partial Public NotInheritable Class GSTwoPropsNI
 												End If
 											Next Rep
 										End If
-										DidRejectAltRates(Look) = AltCount / Repeats
-										FutilityRates(Look) = FutilCount / Repeats
-										DidRejectNullRates(Look) = NullCount / Repeats
-										ReversalRates(Look) = RevCount / Repeats
+										DidRejectAltRates(Look) = AltCount / SimulationCount
+										FutilityRates(Look) = FutilCount / SimulationCount
+										DidRejectNullRates(Look) = NullCount / SimulationCount
+										ReversalRates(Look) = RevCount / SimulationCount
 									End If
 									RowBuffer(5) = FormatValue(Look, OnePropCount, DidRejectAltRates(Look), PropsFormat)
 									RowBuffer(7) = FormatValue(Look, OnePropCount, FutilityRates(Look), PropsFormat)
@@ -608,7 +608,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
 										NullCount = 0
 										RevCount = 0
 										If Offset = 1 Then
-											For Rep = 1 To Repeats
+											For Rep = 1 To SimulationCount
 												If X1ba(L, Look - OnePropCount, Rep) < .BE.LoBndZ(Look) Then
 													AltCount = AltCount + 1
 												ElseIf X1ba(L, Look - OnePropCount, Rep) > .BFE.HiBndZ(Look) Then
@@ -621,7 +621,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
 												End If
 											Next Rep
 										Else
-											For Rep = 1 To Repeats
+											For Rep = 1 To SimulationCount
 												If StopFlag(Rep) = 0 Then
 													If X1ba(L, Look - OnePropCount, Rep) < .BE.LoBndZ(Look) Then
 														AltCount = AltCount + 1
@@ -671,10 +671,10 @@ Partial Public NotInheritable Class GSTwoPropsNI
 												End If
 											Next Rep
 										End If
-										DidRejectAltRates(Look) = AltCount / Repeats
-										FutilityRates(Look) = FutilCount / Repeats
-										DidRejectNullRates(Look) = NullCount / Repeats
-										ReversalRates(Look) = RevCount / Repeats
+										DidRejectAltRates(Look) = AltCount / SimulationCount
+										FutilityRates(Look) = FutilCount / SimulationCount
+										DidRejectNullRates(Look) = NullCount / SimulationCount
+										ReversalRates(Look) = RevCount / SimulationCount
 									End If
 									RowBuffer(5) = FormatValue(Look, OnePropCount, DidRejectAltRates(Look), PropsFormat)
 									RowBuffer(7) = FormatValue(Look, OnePropCount, FutilityRates(Look), PropsFormat)
@@ -693,7 +693,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
 										AltCount = 0
 										FutilCount = 0
 										If Offset = 1 Then
-											For Rep = 1 To Repeats
+											For Rep = 1 To SimulationCount
 												If X1ba(L, Look - OnePropCount, Rep) > .BE.HiBndZ(Look) Then
 													AltCount = AltCount + 1
 												ElseIf X1ba(L, Look - OnePropCount, Rep) < .BFE.LoBndZ(Look) Then
@@ -701,7 +701,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
 												End If
 											Next Rep
 										Else
-											For Rep = 1 To Repeats
+											For Rep = 1 To SimulationCount
 												If StopFlag(Rep) = 0 Then
 													If X1ba(L, Look - OnePropCount, Rep) > .BE.HiBndZ(Look) Then
 														AltCount = AltCount + 1
@@ -720,8 +720,8 @@ Partial Public NotInheritable Class GSTwoPropsNI
 												End If
 											Next Rep
 										End If
-										DidRejectAltRates(Look) = AltCount / Repeats
-										FutilityRates(Look) = FutilCount / Repeats
+										DidRejectAltRates(Look) = AltCount / SimulationCount
+										FutilityRates(Look) = FutilCount / SimulationCount
 									End If
 									RowBuffer(5) = FormatValue(Look, OnePropCount, DidRejectAltRates(Look), PropsFormat)
 									RowBuffer(7) = FormatValue(Look, OnePropCount, FutilityRates(Look), PropsFormat)
@@ -732,7 +732,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
 										AltCount = 0
 										FutilCount = 0
 										If Offset = 1 Then
-											For Rep = 1 To Repeats
+											For Rep = 1 To SimulationCount
 												If X1ba(L, Look - OnePropCount, Rep) < .BE.LoBndZ(Look) Then
 													AltCount = AltCount + 1
 												ElseIf X1ba(L, Look - OnePropCount, Rep) > .BFE.HiBndZ(Look) Then
@@ -740,7 +740,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
 												End If
 											Next Rep
 										Else
-											For Rep = 1 To Repeats
+											For Rep = 1 To SimulationCount
 												If StopFlag(Rep) = 0 Then
 													If X1ba(L, Look - OnePropCount, Rep) < .BE.LoBndZ(Look) Then
 														AltCount = AltCount + 1
@@ -759,8 +759,8 @@ Partial Public NotInheritable Class GSTwoPropsNI
 												End If
 											Next Rep
 										End If
-										DidRejectAltRates(Look) = AltCount / Repeats
-										FutilityRates(Look) = FutilCount / Repeats
+										DidRejectAltRates(Look) = AltCount / SimulationCount
+										FutilityRates(Look) = FutilCount / SimulationCount
 									End If
 									RowBuffer(5) = FormatValue(Look, OnePropCount, DidRejectAltRates(Look), PropsFormat)
 									RowBuffer(7) = FormatValue(Look, OnePropCount, FutilityRates(Look), PropsFormat)
@@ -786,7 +786,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
 										NullCount = 0
 										RevCount = 0
 										If Offset = 1 Then
-											For Rep = 1 To Repeats
+											For Rep = 1 To SimulationCount
 												If X1ba(L, Look - OnePropCount, Rep) > .BE.HiBndZ(Look) Then
 													AltCount = AltCount + 1
 												ElseIf X1ba(L, Look - OnePropCount, Rep) < .BFE.LoBndZ(Look) Then
@@ -799,7 +799,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
 												End If
 											Next Rep
 										Else
-											For Rep = 1 To Repeats
+											For Rep = 1 To SimulationCount
 												If StopFlag(Rep) = 0 Then
 													If X1ba(L, Look - OnePropCount, Rep) > .BE.HiBndZ(Look) Then
 														AltCount = AltCount + 1
@@ -849,10 +849,10 @@ Partial Public NotInheritable Class GSTwoPropsNI
 												End If
 											Next Rep
 										End If
-										DidRejectAltRates(Look) = AltCount / Repeats
-										FutilityRates(Look) = FutilCount / Repeats
-										DidRejectNullRates(Look) = NullCount / Repeats
-										ReversalRates(Look) = RevCount / Repeats
+										DidRejectAltRates(Look) = AltCount / SimulationCount
+										FutilityRates(Look) = FutilCount / SimulationCount
+										DidRejectNullRates(Look) = NullCount / SimulationCount
+										ReversalRates(Look) = RevCount / SimulationCount
 									End If
 									RowBuffer(5) = FormatValue(Look, OnePropCount, DidRejectAltRates(Look), PropsFormat)
 									RowBuffer(7) = FormatValue(Look, OnePropCount, FutilityRates(Look), PropsFormat)
@@ -870,7 +870,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
 										NullCount = 0
 										RevCount = 0
 										If Offset = 1 Then
-											For Rep = 1 To Repeats
+											For Rep = 1 To SimulationCount
 												If X1ba(L, Look - OnePropCount, Rep) < .BE.LoBndZ(Look) Then
 													AltCount = AltCount + 1
 												ElseIf X1ba(L, Look - OnePropCount, Rep) > .BFE.HiBndZ(Look) Then
@@ -883,7 +883,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
 												End If
 											Next Rep
 										Else
-											For Rep = 1 To Repeats
+											For Rep = 1 To SimulationCount
 												If StopFlag(Rep) = 0 Then
 													If X1ba(L, Look - OnePropCount, Rep) < .BE.LoBndZ(Look) Then
 														AltCount = AltCount + 1
@@ -933,10 +933,10 @@ Partial Public NotInheritable Class GSTwoPropsNI
 												End If
 											Next Rep
 										End If
-										DidRejectAltRates(Look) = AltCount / Repeats
-										FutilityRates(Look) = FutilCount / Repeats
-										DidRejectNullRates(Look) = NullCount / Repeats
-										ReversalRates(Look) = RevCount / Repeats
+										DidRejectAltRates(Look) = AltCount / SimulationCount
+										FutilityRates(Look) = FutilCount / SimulationCount
+										DidRejectNullRates(Look) = NullCount / SimulationCount
+										ReversalRates(Look) = RevCount / SimulationCount
 									End If
 									RowBuffer(5) = FormatValue(Look, OnePropCount, DidRejectAltRates(Look), PropsFormat)
 									RowBuffer(7) = FormatValue(Look, OnePropCount, FutilityRates(Look), PropsFormat)

@@ -109,7 +109,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
     Dim [Step] As Integer
     Dim Sequence As Integer
     Dim Marks As Integer
-    Dim Repeats As Integer
+    Dim SimulationCount As Integer
     Dim Cycles As Integer
     Dim _panelObjects() As Reporting.Reporting2.PanelObjType
     Dim Flags As Integer

@@ -100,9 +100,9 @@ Namespace ZENDEZO
                 _includeAxes = CInt(_panelObjects(312).V(0))
             End If
 
-            PointSize = CInt(_panelObjects(320).V(0))
+            SimulationCount = CInt(_panelObjects(320).V(0))
             ' Values below 2, including 0 and negatives, are replaced by 1000.
-            If PointSize < 2 Then PointSize = 1000
+            If SimulationCount < 2 Then SimulationCount = 1000
             LabelOffset = CInt(_panelObjects(321).V(0))
 
             _titleHeaderFlag = CInt(_panelObjects(302).V(0))

@@ -4,7 +4,7 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class GSTwoPropsSM
     ''' <summary>
     ''' Writes the report for look d. When looks remain (d &lt; StageCount), it first simulates
-    ''' PointSize trials per reported delta, keeping the observed values and drawing the rest. It
+    ''' SimulationCount trials per reported delta, keeping the observed values and drawing the rest. It
     ''' then writes one row per look with the bounds and the share of simulations crossing each one.
     ''' When d &gt;= StageCount nothing is simulated and only the settings and a closing line are
     ''' written. rowCount ends at the number of rows written for the last reported delta; if every
@@ -39,8 +39,8 @@ Partial Public NotInheritable Class GSTwoPropsSM
                 M01(m5) = _looks(d).X2(m5)
             Next m5
             ' The indexes are delta scenario, look offset past d (1 to StageCount - d) and
-            ' simulation (1 to PointSize). Index 0 of each dimension stays unused.
-            ReDim p1Hat(_looks(0).NumDels, StageCount - d, PointSize)
+            ' simulation (1 to SimulationCount). Index 0 of each dimension stays unused.
+            ReDim p1Hat(_looks(0).NumDels, StageCount - d, SimulationCount)
             For N3 = 1 To _looks(0).NumDels
                 ' Delta 1 is skipped when DelDesignFlag is 0, and delta 2 when DelDataFlag is 0;
                 ' any other delta always runs. The report loops repeat the same tests and must
@@ -52,10 +52,10 @@ Partial Public NotInheritable Class GSTwoPropsSM
                 If N3 = 2 And _looks(0).DelDataFlag = 0 Then
                     Continue For
                 End If
-                For N4 = 1 To PointSize
+                For N4 = 1 To SimulationCount
                     ' A progress note every 1000 simulations, so runs shorter than 1000 show none.
                     If N4 Mod 1000 = 0 Then
-                        StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, StringTable.ReadString(1124510) & N4.ToString() & StringTable.ReadString(49839) & PointSize.ToString() & StringTable.ReadString(37224))
+                        StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, StringTable.ReadString(1124510) & N4.ToString() & StringTable.ReadString(49839) & SimulationCount.ToString() & StringTable.ReadString(37224))
                     End If
                     ' Simulate Data
                     Dim X0(n1), Y0(n2) As Double
@@ -126,7 +126,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                     ' look of this delta, which makes the counts below first-crossing counts. The
                     ' LabelOffset = 1 branches never read them, so they are only allocated when
                     ' LabelOffset is 0.
-                    ReDim flg(PointSize), UsedFlg(PointSize)
+                    ReDim flg(SimulationCount), UsedFlg(SimulationCount)
                 End If
                 ' Reset per delta, so a look k <= d, which is never computed, keeps 0 rather than
                 ' a value from the previous delta.
@@ -137,7 +137,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                     If rowCount = 0 Or closedel1 = 0 Then
                         closedel1 = 1
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(d).Del(N3).Delta, StringTable.ReadString(181898)), 0, Report)
-                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(PointSize, CStr(0)), 0, Report, 3)
+                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(SimulationCount, CStr(0)), 0, Report, 3)
                         AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, Report, 3)
                         PlotFrameLayout.AddBindingRules(_looks(0), Report)
                         PlotFrameLayout.WriteDesignNotes(LabelOffset, _looks(0), Report)
@@ -248,7 +248,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                     If k > d Then
                                         cntE = 0
                                         If LabelOffset = 1 Then
-                                            For isim = 1 To PointSize
+                                            For isim = 1 To SimulationCount
                                                 ' With LabelOffset = 1 every simulation is tested at
                                                 ' every look whatever happened earlier. The same
                                                 ' simulation can therefore count at several looks,
@@ -259,7 +259,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                                 End If
                                             Next isim
                                         Else
-                                            For isim = 1 To PointSize
+                                            For isim = 1 To SimulationCount
                                                 ' Stopping count: a simulation is counted only at
                                                 ' the first look where it crosses, then flagged, so
                                                 ' later looks skip it. Summing sig over the looks
@@ -272,24 +272,24 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                                 End If
                                             Next isim
                                         End If
-                                        ' The denominator is always PointSize, not the number of
+                                        ' The denominator is always SimulationCount, not the number of
                                         ' simulations still running. Example: with 10000
                                         ' simulations, 400 stopped earlier and 250 first crossing
                                         ' at look 3, sig(3) = 250 / 10000 = 0.025.
-                                        sig(k) = cntE / PointSize
+                                        sig(k) = cntE / SimulationCount
                                     End If
                                 Else
                                     RowValues(4) = ListSamples.FormatNumberValue(TenToMissing(.BE.LoBndZ(k)), ConclusionText)
                                     If k > d Then
                                         cntE = 0
                                         If LabelOffset = 1 Then
-                                            For isim = 1 To PointSize
+                                            For isim = 1 To SimulationCount
                                                 If p1Hat(N3, k - d, isim) < .BE.LoBndZ(k) Then
                                                     cntE += 1
                                                 End If
                                             Next isim
                                         Else
-                                            For isim = 1 To PointSize
+                                            For isim = 1 To SimulationCount
                                                 If flg(isim) = 0 Then
                                                     If p1Hat(N3, k - d, isim) < .BE.LoBndZ(k) Then
                                                         cntE += 1
@@ -298,7 +298,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                                 End If
                                             Next isim
                                         End If
-                                        sig(k) = cntE / PointSize
+                                        sig(k) = cntE / SimulationCount
                                     End If
                                 End If
                             End With
@@ -322,7 +322,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                         cntE = 0
                                         cntH = 0
                                         If LabelOffset = 1 Then
-                                            For isim = 1 To PointSize
+                                            For isim = 1 To SimulationCount
                                                 If p1Hat(N3, k - d, isim) > .BE.HiBndZ(k) Then
                                                     cntE += 1
                                                 ElseIf p1Hat(N3, k - d, isim) < .BH.LoBndZ(k) Then
@@ -330,7 +330,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                                 End If
                                             Next isim
                                         Else
-                                            For isim = 1 To PointSize
+                                            For isim = 1 To SimulationCount
                                                 If flg(isim) = 0 Then
                                                     If p1Hat(N3, k - d, isim) > .BE.HiBndZ(k) Then
                                                         cntE += 1
@@ -349,8 +349,8 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                                 End If
                                             Next isim
                                         End If
-                                        sig(k) = cntE / PointSize
-                                        sigH(k) = cntH / PointSize
+                                        sig(k) = cntE / SimulationCount
+                                        sigH(k) = cntH / SimulationCount
                                     End If
                                     RowValues(5) = FormatCell(k, d, sig(k), _propsFormat)
                                     RowValues(7) = FormatCell(k, d, sigH(k), _propsFormat)
@@ -361,7 +361,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                         cntE = 0
                                         cntH = 0
                                         If LabelOffset = 1 Then
-                                            For isim = 1 To PointSize
+                                            For isim = 1 To SimulationCount
                                                 If p1Hat(N3, k - d, isim) < .BE.LoBndZ(k) Then
                                                     cntE += 1
                                                 ElseIf p1Hat(N3, k - d, isim) > .BH.HiBndZ(k) Then
@@ -369,7 +369,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                                 End If
                                             Next isim
                                         Else
-                                            For isim = 1 To PointSize
+                                            For isim = 1 To SimulationCount
                                                 If flg(isim) = 0 Then
                                                     If p1Hat(N3, k - d, isim) < .BE.LoBndZ(k) Then
                                                         cntE += 1
@@ -384,8 +384,8 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                                 End If
                                             Next isim
                                         End If
-                                        sig(k) = cntE / PointSize
-                                        sigH(k) = cntH / PointSize
+                                        sig(k) = cntE / SimulationCount
+                                        sigH(k) = cntH / SimulationCount
                                     End If
                                     RowValues(5) = FormatCell(k, d, sig(k), _propsFormat)
                                     RowValues(7) = FormatCell(k, d, sigH(k), _propsFormat)
@@ -401,7 +401,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                         cntE = 0
                                         cntFE = 0
                                         If LabelOffset = 1 Then
-                                            For isim = 1 To PointSize
+                                            For isim = 1 To SimulationCount
                                                 If p1Hat(N3, k - d, isim) > .BE.HiBndZ(k) Then
                                                     cntE += 1
                                                 ElseIf p1Hat(N3, k - d, isim) < .BFE.LoBndZ(k) Then
@@ -409,7 +409,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                                 End If
                                             Next isim
                                         Else
-                                            For isim = 1 To PointSize
+                                            For isim = 1 To SimulationCount
                                                 If flg(isim) = 0 Then
                                                     If p1Hat(N3, k - d, isim) > .BE.HiBndZ(k) Then
                                                         cntE += 1
@@ -436,10 +436,10 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                                 End If
                                             Next isim
                                         End If
-                                        sig(k) = cntE / PointSize
+                                        sig(k) = cntE / SimulationCount
                                         ' LoFE holds the BFE share in both layouts, including the
                                         ' one-sided one, where BFE.HiBndZ is the bound used.
-                                        LoFE(k) = cntFE / PointSize
+                                        LoFE(k) = cntFE / SimulationCount
                                     End If
                                     RowValues(5) = FormatCell(k, d, sig(k), _propsFormat)
                                     RowValues(7) = FormatCell(k, d, LoFE(k), _propsFormat)
@@ -450,7 +450,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                         cntE = 0
                                         cntFE = 0
                                         If LabelOffset = 1 Then
-                                            For isim = 1 To PointSize
+                                            For isim = 1 To SimulationCount
                                                 If p1Hat(N3, k - d, isim) < .BE.LoBndZ(k) Then
                                                     cntE += 1
                                                 ElseIf p1Hat(N3, k - d, isim) > .BFE.HiBndZ(k) Then
@@ -458,7 +458,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                                 End If
                                             Next isim
                                         Else
-                                            For isim = 1 To PointSize
+                                            For isim = 1 To SimulationCount
                                                 If flg(isim) = 0 Then
                                                     If p1Hat(N3, k - d, isim) < .BE.LoBndZ(k) Then
                                                         cntE += 1
@@ -477,8 +477,8 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                                 End If
                                             Next isim
                                         End If
-                                        sig(k) = cntE / PointSize
-                                        LoFE(k) = cntFE / PointSize
+                                        sig(k) = cntE / SimulationCount
+                                        LoFE(k) = cntFE / SimulationCount
                                     End If
                                     RowValues(5) = FormatCell(k, d, sig(k), _propsFormat)
                                     RowValues(7) = FormatCell(k, d, LoFE(k), _propsFormat)
@@ -501,7 +501,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                         cntH = 0
                                         cntFH = 0
                                         If LabelOffset = 1 Then
-                                            For isim = 1 To PointSize
+                                            For isim = 1 To SimulationCount
                                                 If p1Hat(N3, k - d, isim) > .BE.HiBndZ(k) Then
                                                     cntE += 1
                                                 ElseIf p1Hat(N3, k - d, isim) < .BFE.LoBndZ(k) Then
@@ -518,7 +518,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                                 End If
                                             Next isim
                                         Else
-                                            For isim = 1 To PointSize
+                                            For isim = 1 To SimulationCount
                                                 If flg(isim) = 0 Then
                                                     If p1Hat(N3, k - d, isim) > .BE.HiBndZ(k) Then
                                                         cntE += 1
@@ -577,13 +577,13 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                                 End If
                                             Next isim
                                         End If
-                                        ' Each share is over PointSize. With flags and both
+                                        ' Each share is over SimulationCount. With flags and both
                                         ' Binding 0, one joint futility stop adds to both LoFE and
                                         ' HiFE.
-                                        sig(k) = cntE / PointSize
-                                        LoFE(k) = cntFE / PointSize
-                                        sigH(k) = cntH / PointSize
-                                        HiFE(k) = cntFH / PointSize
+                                        sig(k) = cntE / SimulationCount
+                                        LoFE(k) = cntFE / SimulationCount
+                                        sigH(k) = cntH / SimulationCount
+                                        HiFE(k) = cntFH / SimulationCount
                                     End If
                                     RowValues(5) = FormatCell(k, d, sig(k), _propsFormat)
                                     RowValues(7) = FormatCell(k, d, LoFE(k), _propsFormat)
@@ -604,7 +604,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                         cntH = 0
                                         cntFH = 0
                                         If LabelOffset = 1 Then
-                                            For isim = 1 To PointSize
+                                            For isim = 1 To SimulationCount
                                                 If p1Hat(N3, k - d, isim) < .BE.LoBndZ(k) Then
                                                     cntE += 1
                                                 ElseIf p1Hat(N3, k - d, isim) > .BFE.HiBndZ(k) Then
@@ -617,7 +617,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                                 End If
                                             Next isim
                                         Else
-                                            For isim = 1 To PointSize
+                                            For isim = 1 To SimulationCount
                                                 If flg(isim) = 0 Then
                                                     If p1Hat(N3, k - d, isim) < .BE.LoBndZ(k) Then
                                                         cntE += 1
@@ -664,10 +664,10 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                                 End If
                                             Next isim
                                         End If
-                                        sig(k) = cntE / PointSize
-                                        LoFE(k) = cntFE / PointSize
-                                        sigH(k) = cntH / PointSize
-                                        HiFE(k) = cntFH / PointSize
+                                        sig(k) = cntE / SimulationCount
+                                        LoFE(k) = cntFE / SimulationCount
+                                        sigH(k) = cntH / SimulationCount
+                                        HiFE(k) = cntFH / SimulationCount
                                     End If
                                     RowValues(5) = FormatCell(k, d, sig(k), _propsFormat)
                                     RowValues(7) = FormatCell(k, d, LoFE(k), _propsFormat)
@@ -688,7 +688,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                         cntE = 0
                                         cntFE = 0
                                         If LabelOffset = 1 Then
-                                            For isim = 1 To PointSize
+                                            For isim = 1 To SimulationCount
                                                 If p1Hat(N3, k - d, isim) > .BE.HiBndZ(k) Then
                                                     cntE += 1
                                                 ElseIf p1Hat(N3, k - d, isim) < .BFE.LoBndZ(k) Then
@@ -696,7 +696,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                                 End If
                                             Next isim
                                         Else
-                                            For isim = 1 To PointSize
+                                            For isim = 1 To SimulationCount
                                                 If flg(isim) = 0 Then
                                                     If p1Hat(N3, k - d, isim) > .BE.HiBndZ(k) Then
                                                         cntE += 1
@@ -715,8 +715,8 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                                 End If
                                             Next isim
                                         End If
-                                        sig(k) = cntE / PointSize
-                                        LoFE(k) = cntFE / PointSize
+                                        sig(k) = cntE / SimulationCount
+                                        LoFE(k) = cntFE / SimulationCount
                                     End If
                                     RowValues(5) = FormatCell(k, d, sig(k), _propsFormat)
                                     RowValues(7) = FormatCell(k, d, LoFE(k), _propsFormat)
@@ -727,7 +727,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                         cntE = 0
                                         cntFE = 0
                                         If LabelOffset = 1 Then
-                                            For isim = 1 To PointSize
+                                            For isim = 1 To SimulationCount
                                                 If p1Hat(N3, k - d, isim) < .BE.LoBndZ(k) Then
                                                     cntE += 1
                                                 ElseIf p1Hat(N3, k - d, isim) > .BFE.HiBndZ(k) Then
@@ -735,7 +735,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                                 End If
                                             Next isim
                                         Else
-                                            For isim = 1 To PointSize
+                                            For isim = 1 To SimulationCount
                                                 If flg(isim) = 0 Then
                                                     If p1Hat(N3, k - d, isim) < .BE.LoBndZ(k) Then
                                                         cntE += 1
@@ -754,8 +754,8 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                                 End If
                                             Next isim
                                         End If
-                                        sig(k) = cntE / PointSize
-                                        LoFE(k) = cntFE / PointSize
+                                        sig(k) = cntE / SimulationCount
+                                        LoFE(k) = cntFE / SimulationCount
                                     End If
                                     RowValues(5) = FormatCell(k, d, sig(k), _propsFormat)
                                     RowValues(7) = FormatCell(k, d, LoFE(k), _propsFormat)
@@ -780,7 +780,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                         cntH = 0
                                         cntFH = 0
                                         If LabelOffset = 1 Then
-                                            For isim = 1 To PointSize
+                                            For isim = 1 To SimulationCount
                                                 If p1Hat(N3, k - d, isim) > .BE.HiBndZ(k) Then
                                                     cntE += 1
                                                 ElseIf p1Hat(N3, k - d, isim) < .BFE.LoBndZ(k) Then
@@ -793,7 +793,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                                 End If
                                             Next isim
                                         Else
-                                            For isim = 1 To PointSize
+                                            For isim = 1 To SimulationCount
                                                 If flg(isim) = 0 Then
                                                     If p1Hat(N3, k - d, isim) > .BE.HiBndZ(k) Then
                                                         cntE += 1
@@ -840,10 +840,10 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                                 End If
                                             Next isim
                                         End If
-                                        sig(k) = cntE / PointSize
-                                        LoFE(k) = cntFE / PointSize
-                                        sigH(k) = cntH / PointSize
-                                        HiFE(k) = cntFH / PointSize
+                                        sig(k) = cntE / SimulationCount
+                                        LoFE(k) = cntFE / SimulationCount
+                                        sigH(k) = cntH / SimulationCount
+                                        HiFE(k) = cntFH / SimulationCount
                                     End If
                                     RowValues(5) = FormatCell(k, d, sig(k), _propsFormat)
                                     RowValues(7) = FormatCell(k, d, LoFE(k), _propsFormat)
@@ -860,7 +860,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                         cntH = 0
                                         cntFH = 0
                                         If LabelOffset = 1 Then
-                                            For isim = 1 To PointSize
+                                            For isim = 1 To SimulationCount
                                                 If p1Hat(N3, k - d, isim) < .BE.LoBndZ(k) Then
                                                     cntE += 1
                                                 ElseIf p1Hat(N3, k - d, isim) > .BFE.HiBndZ(k) Then
@@ -873,7 +873,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                                 End If
                                             Next isim
                                         Else
-                                            For isim = 1 To PointSize
+                                            For isim = 1 To SimulationCount
                                                 If flg(isim) = 0 Then
                                                     If p1Hat(N3, k - d, isim) < .BE.LoBndZ(k) Then
                                                         cntE += 1
@@ -920,10 +920,10 @@ Partial Public NotInheritable Class GSTwoPropsSM
                                                 End If
                                             Next isim
                                         End If
-                                        sig(k) = cntE / PointSize
-                                        LoFE(k) = cntFE / PointSize
-                                        sigH(k) = cntH / PointSize
-                                        HiFE(k) = cntFH / PointSize
+                                        sig(k) = cntE / SimulationCount
+                                        LoFE(k) = cntFE / SimulationCount
+                                        sigH(k) = cntH / SimulationCount
+                                        HiFE(k) = cntFH / SimulationCount
                                     End If
                                     RowValues(5) = FormatCell(k, d, sig(k), _propsFormat)
                                     RowValues(7) = FormatCell(k, d, LoFE(k), _propsFormat)
@@ -962,7 +962,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
                     Else
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(d).Del(N3).Delta, StringTable.ReadString(181898)), 0, Report)
                     End If
-                    ' No simulations ran here, so a fixed text takes the place of PointSize.
+                    ' No simulations ran here, so a fixed text takes the place of SimulationCount.
                     AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, StringTable.ReadString(167297), 0, Report, 3)
                     AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1118624), 0, _looks(0).AltHypoStr, 0, Report, 3)
                     AutoReportModule.AppendFormattedNumber(StringTable.ReadString(734634), 0, _looks(0).SM, 0, Report, 3)

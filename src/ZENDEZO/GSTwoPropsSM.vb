@@ -112,7 +112,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
     Private MinimumIndex As Integer
     Private MaximumIndex As Integer
     Private GridLines As Integer
-    Private PointSize As Integer
+    Private SimulationCount As Integer
     Private LineWidth As Integer
     Private _panelObjects() As Reporting.Reporting2.PanelObjType
     Private RowValues() As Object

@@ -165,10 +165,10 @@ Partial Public NotInheritable Class GSTwoSurv
             ShowNotes = CInt(PanelObjects(312).V(0))
         End If
 
-        Rank = CInt(PanelObjects(320).V(0))
+        SimulationCount = CInt(PanelObjects(320).V(0))
         ' Any value below 2, including 0 and negatives, is replaced by 1000.
-        If Rank < 2 Then
-            Rank = 1000
+        If SimulationCount < 2 Then
+            SimulationCount = 1000
         End If
 
         Offset = CInt(PanelObjects(321).V(0))

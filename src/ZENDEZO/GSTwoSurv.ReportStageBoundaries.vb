@@ -11,7 +11,7 @@ Namespace ZENDEZO
         ''' <summary>
         ''' Writes the simulated boundary-crossing table and the expected-event table for each
         ''' active DelSp, taking look k0 as the current look. When looks remain (k0 &lt; LastIndex)
-        ''' it first runs Rank replicates of the rest of the trial and stores the statistic for
+        ''' it first runs SimulationCount replicates of the rest of the trial and stores the statistic for
         ''' every remaining look. When k0 = LastIndex it writes only a short summary per DelSp.
         ''' Status is reset to 0 for each table and raised by one per row, so on return it holds the
         ''' row count of the last table written. That is LastIndex in the simulation path and 1 in
@@ -131,7 +131,7 @@ Namespace ZENDEZO
                 ' stands for look k0 + Time. Example: k0 = 2 and LastIndex = 5 give slots 1..3 for
                 ' looks 3..5, and the report later reads look 4 from slot Look - k0 = 2. NumHiP,
                 ' PH2Hi and PH1Lo use the same (DelSp, Time) indexing.
-                ReDim BetaHi(_looks(0).NumDels, LastIndex - k0, Rank)
+                ReDim BetaHi(_looks(0).NumDels, LastIndex - k0, SimulationCount)
                 ReDim NumHiP(_looks(0).NumDels, LastIndex - k0)
                 ReDim PH2Hi(_looks(0).NumDels, LastIndex - k0)
                 ReDim PH1Lo(_looks(0).NumDels, LastIndex - k0)
@@ -166,12 +166,12 @@ Namespace ZENDEZO
                     End If
 
                     ' Each j9 is one independent replicate. A progress line goes to the notes box
-                    ' every 1000 replicates; Rank = 2500, for example, writes notes at 1000 and
+                    ' every 1000 replicates; SimulationCount = 2500, for example, writes notes at 1000 and
                     ' 2000.
-                    For j9 = 1 To Rank
+                    For j9 = 1 To SimulationCount
                         If (j9 Mod 1000 = 0) Then
                             With PanelForm
-                                StyleMapper.AppendLine(.RichTextBox_Notes, StringTable.ReadString(1124510) & j9.ToString & StringTable.ReadString(49839) & Rank.ToString & StringTable.ReadString(37224))
+                                StyleMapper.AppendLine(.RichTextBox_Notes, StringTable.ReadString(1124510) & j9.ToString & StringTable.ReadString(49839) & SimulationCount.ToString & StringTable.ReadString(37224))
                             End With
                         End If
 
@@ -311,12 +311,12 @@ Namespace ZENDEZO
                         Next
 
                     Next
-                    ' Averaging over Rank replicates. Rank must be positive: with Rank = 0 these
+                    ' Averaging over SimulationCount replicates. SimulationCount must be positive: with SimulationCount = 0 these
                     ' divisions, and the probabilities below, give NaN. Example: Bp1 summing to
-                    ' 4200 over Rank = 1000 shows as 4.2.
+                    ' 4200 over SimulationCount = 1000 shows as 4.2.
                     For Time = 1 To LastIndex - k0
-                        PH2Hi(DelSp, Time) = PH2Hi(DelSp, Time) / Rank
-                        PH1Lo(DelSp, Time) = PH1Lo(DelSp, Time) / Rank
+                        PH2Hi(DelSp, Time) = PH2Hi(DelSp, Time) / SimulationCount
+                        PH1Lo(DelSp, Time) = PH1Lo(DelSp, Time) / SimulationCount
                     Next
 
                 Next
@@ -346,10 +346,10 @@ Namespace ZENDEZO
                     ' one DelSp they persist across all looks, which is what makes the counts
                     ' there first-crossing counts.
                     If Offset = 0 Then
-                        ReDim Done1(Rank)
-                        ReDim Done2(Rank)
-                        ReDim Done3(Rank)
-                        ReDim Done4(Rank)
+                        ReDim Done1(SimulationCount)
+                        ReDim Done2(SimulationCount)
+                        ReDim Done3(SimulationCount)
+                        ReDim Done4(SimulationCount)
                     End If
 
                     ' Indexed by look number. Entries for looks up to k0 stay 0 because only
@@ -368,7 +368,7 @@ Namespace ZENDEZO
                         If Status = 0 Or HeaderDone = 0 Then
                             HeaderDone = 1
                             AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(k0).Del(DelSp).Delta, StringTable.ReadString(181898)), 0, ReportBuffer)
-                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(Rank, "0"), 0, ReportBuffer, 3)
+                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(SimulationCount, "0"), 0, ReportBuffer, 3)
                             AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, ReportBuffer, 3)
 
                             ' Failure totals are summed over the remaining looks for this DelSp.
@@ -519,7 +519,7 @@ Namespace ZENDEZO
                                             ' are first-crossing probabilities and their sum over
                                             ' looks cannot exceed 1.
                                             If Offset = 1 Then
-                                                For i9 = 1 To Rank
+                                                For i9 = 1 To SimulationCount
                                                     If BetaHi(DelSp, Look - k0, i9) > .BE.HiBndZ(Look) Then
                                                         CountE += 1
                                                     End If
@@ -527,7 +527,7 @@ Namespace ZENDEZO
                                             Else
                                                 ' Example: a replicate above the boundary at looks 3
                                                 ' and 4 adds to CountE at look 3 only.
-                                                For i9 = 1 To Rank
+                                                For i9 = 1 To SimulationCount
                                                     If Done1(i9) = 0 Then
                                                         If BetaHi(DelSp, Look - k0, i9) > .BE.HiBndZ(Look) Then
                                                             CountE += 1
@@ -537,21 +537,21 @@ Namespace ZENDEZO
                                                 Next
                                             End If
                                             ' Share of replicates crossing at this look. Example:
-                                            ' 230 of Rank = 1000 gives 0.23.
-                                            ProbE(Look) = CountE / Rank
+                                            ' 230 of SimulationCount = 1000 gives 0.23.
+                                            ProbE(Look) = CountE / SimulationCount
                                         End If
                                     Else
                                         RowValues(4) = ListSamples.FormatNumberValue(TenToMissing(.BE.LoBndZ(Look)), ColorName)
                                         If Look > k0 Then
                                             CountE = 0
                                             If Offset = 1 Then
-                                                For i9 = 1 To Rank
+                                                For i9 = 1 To SimulationCount
                                                     If BetaHi(DelSp, Look - k0, i9) < .BE.LoBndZ(Look) Then
                                                         CountE += 1
                                                     End If
                                                 Next
                                             Else
-                                                For i9 = 1 To Rank
+                                                For i9 = 1 To SimulationCount
                                                     If Done1(i9) = 0 Then
                                                         If BetaHi(DelSp, Look - k0, i9) < .BE.LoBndZ(Look) Then
                                                             CountE += 1
@@ -560,7 +560,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            ProbE(Look) = CountE / Rank
+                                            ProbE(Look) = CountE / SimulationCount
                                         End If
                                     End If
                                 End With
@@ -586,7 +586,7 @@ Namespace ZENDEZO
                                             ' the two counts at a given look. Efficacy is tested
                                             ' first.
                                             If Offset = 1 Then
-                                                For i9 = 1 To Rank
+                                                For i9 = 1 To SimulationCount
                                                     If BetaHi(DelSp, Look - k0, i9) > .BE.HiBndZ(Look) Then
                                                         CountE += 1
                                                     ElseIf BetaHi(DelSp, Look - k0, i9) < .BH.LoBndZ(Look) Then
@@ -598,7 +598,7 @@ Namespace ZENDEZO
                                                 ' and Done2. Crossing one boundary therefore removes
                                                 ' the replicate only from later counts of that same
                                                 ' boundary.
-                                                For i9 = 1 To Rank
+                                                For i9 = 1 To SimulationCount
                                                     If Done1(i9) = 0 Then
                                                         If BetaHi(DelSp, Look - k0, i9) > .BE.HiBndZ(Look) Then
                                                             CountE += 1
@@ -613,8 +613,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            ProbE(Look) = CountE / Rank
-                                            ProbH(Look) = CountH / Rank
+                                            ProbE(Look) = CountE / SimulationCount
+                                            ProbH(Look) = CountH / SimulationCount
                                         End If
                                         RowValues(5) = FormatValue(Look, k0, ProbE(Look), PropsFormat)
                                         RowValues(7) = FormatValue(Look, k0, ProbH(Look), PropsFormat)
@@ -625,7 +625,7 @@ Namespace ZENDEZO
                                             CountE = 0
                                             CountH = 0
                                             If Offset = 1 Then
-                                                For i9 = 1 To Rank
+                                                For i9 = 1 To SimulationCount
                                                     If BetaHi(DelSp, Look - k0, i9) < .BE.LoBndZ(Look) Then
                                                         CountE += 1
                                                     ElseIf BetaHi(DelSp, Look - k0, i9) > .BH.HiBndZ(Look) Then
@@ -635,7 +635,7 @@ Namespace ZENDEZO
                                             Else
                                                 ' Same separate-flag rule as 469, with the sides
                                                 ' reversed.
-                                                For i9 = 1 To Rank
+                                                For i9 = 1 To SimulationCount
                                                     If Done1(i9) = 0 Then
                                                         If BetaHi(DelSp, Look - k0, i9) < .BE.LoBndZ(Look) Then
                                                             CountE += 1
@@ -650,8 +650,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            ProbE(Look) = CountE / Rank
-                                            ProbH(Look) = CountH / Rank
+                                            ProbE(Look) = CountE / SimulationCount
+                                            ProbH(Look) = CountH / SimulationCount
                                         End If
                                         RowValues(5) = FormatValue(Look, k0, ProbE(Look), PropsFormat)
                                         RowValues(7) = FormatValue(Look, k0, ProbH(Look), PropsFormat)
@@ -672,7 +672,7 @@ Namespace ZENDEZO
                                             ' Efficacy is tested first, and the ElseIf keeps a
                                             ' replicate out of both counts at the same look.
                                             If Offset = 1 Then
-                                                For i9 = 1 To Rank
+                                                For i9 = 1 To SimulationCount
                                                     If BetaHi(DelSp, Look - k0, i9) > .BE.HiBndZ(Look) Then
                                                         CountE += 1
                                                     ElseIf BetaHi(DelSp, Look - k0, i9) < .BFE.LoBndZ(Look) Then
@@ -680,7 +680,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             Else
-                                                For i9 = 1 To Rank
+                                                For i9 = 1 To SimulationCount
                                                     If Done1(i9) = 0 Then
                                                         If BetaHi(DelSp, Look - k0, i9) > .BE.HiBndZ(Look) Then
                                                             CountE += 1
@@ -705,8 +705,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            ProbE(Look) = CountE / Rank
-                                            ProbFE(Look) = CountFE / Rank
+                                            ProbE(Look) = CountE / SimulationCount
+                                            ProbFE(Look) = CountFE / SimulationCount
                                         End If
                                         RowValues(5) = FormatValue(Look, k0, ProbE(Look), PropsFormat)
                                         RowValues(7) = FormatValue(Look, k0, ProbFE(Look), PropsFormat)
@@ -717,7 +717,7 @@ Namespace ZENDEZO
                                             CountE = 0
                                             CountFE = 0
                                             If Offset = 1 Then
-                                                For i9 = 1 To Rank
+                                                For i9 = 1 To SimulationCount
                                                     If BetaHi(DelSp, Look - k0, i9) < .BE.LoBndZ(Look) Then
                                                         CountE += 1
                                                     ElseIf BetaHi(DelSp, Look - k0, i9) > .BFE.HiBndZ(Look) Then
@@ -725,7 +725,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             Else
-                                                For i9 = 1 To Rank
+                                                For i9 = 1 To SimulationCount
                                                     If Done1(i9) = 0 Then
                                                         If BetaHi(DelSp, Look - k0, i9) < .BE.LoBndZ(Look) Then
                                                             CountE += 1
@@ -745,8 +745,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            ProbE(Look) = CountE / Rank
-                                            ProbFE(Look) = CountFE / Rank
+                                            ProbE(Look) = CountE / SimulationCount
+                                            ProbFE(Look) = CountFE / SimulationCount
                                         End If
                                         RowValues(5) = FormatValue(Look, k0, ProbE(Look), PropsFormat)
                                         RowValues(7) = FormatValue(Look, k0, ProbFE(Look), PropsFormat)
@@ -781,7 +781,7 @@ Namespace ZENDEZO
                                             ' add to, for example, CountE and CountFH at the same
                                             ' look.
                                             If Offset = 1 Then
-                                                For i9 = 1 To Rank
+                                                For i9 = 1 To SimulationCount
                                                     If BetaHi(DelSp, Look - k0, i9) > .BE.HiBndZ(Look) Then
                                                         CountE += 1
                                                     ElseIf BetaHi(DelSp, Look - k0, i9) < .BFE.LoBndZ(Look) Then
@@ -799,7 +799,7 @@ Namespace ZENDEZO
                                                 ' so a replicate that stops at one step is not
                                                 ' tested at the later steps or at later looks.
                                                 ' Changing this order changes the probabilities.
-                                                For i9 = 1 To Rank
+                                                For i9 = 1 To SimulationCount
                                                     If Done1(i9) = 0 Then
                                                         If BetaHi(DelSp, Look - k0, i9) > .BE.HiBndZ(Look) Then
                                                             CountE += 1
@@ -849,14 +849,14 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            ' All four values are shares of Rank. A replicate can
+                                            ' All four values are shares of SimulationCount. A replicate can
                                             ' add to both futility counts at one look, so these
                                             ' four values need not sum to the share of replicates
                                             ' that stopped.
-                                            ProbE(Look) = CountE / Rank
-                                            ProbFE(Look) = CountFE / Rank
-                                            ProbH(Look) = CountH / Rank
-                                            ProbFH(Look) = CountFH / Rank
+                                            ProbE(Look) = CountE / SimulationCount
+                                            ProbFE(Look) = CountFE / SimulationCount
+                                            ProbH(Look) = CountH / SimulationCount
+                                            ProbFH(Look) = CountFH / SimulationCount
                                         End If
                                         RowValues(5) = FormatValue(Look, k0, ProbE(Look), PropsFormat)
                                         RowValues(7) = FormatValue(Look, k0, ProbFE(Look), PropsFormat)
@@ -877,7 +877,7 @@ Namespace ZENDEZO
                                             ' Same pairwise exclusivity as 627, with the sides
                                             ' reversed.
                                             If Offset = 1 Then
-                                                For i9 = 1 To Rank
+                                                For i9 = 1 To SimulationCount
                                                     If BetaHi(DelSp, Look - k0, i9) < .BE.LoBndZ(Look) Then
                                                         CountE += 1
                                                     ElseIf BetaHi(DelSp, Look - k0, i9) > .BFE.HiBndZ(Look) Then
@@ -891,7 +891,7 @@ Namespace ZENDEZO
                                                 Next
                                             Else
                                                 ' Same order and shared Done1 flag as 641.
-                                                For i9 = 1 To Rank
+                                                For i9 = 1 To SimulationCount
                                                     If Done1(i9) = 0 Then
                                                         If BetaHi(DelSp, Look - k0, i9) < .BE.LoBndZ(Look) Then
                                                             CountE += 1
@@ -940,10 +940,10 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            ProbE(Look) = CountE / Rank
-                                            ProbFE(Look) = CountFE / Rank
-                                            ProbH(Look) = CountH / Rank
-                                            ProbFH(Look) = CountFH / Rank
+                                            ProbE(Look) = CountE / SimulationCount
+                                            ProbFE(Look) = CountFE / SimulationCount
+                                            ProbH(Look) = CountH / SimulationCount
+                                            ProbFH(Look) = CountFH / SimulationCount
                                         End If
                                         RowValues(5) = FormatValue(Look, k0, ProbE(Look), PropsFormat)
                                         RowValues(7) = FormatValue(Look, k0, ProbFE(Look), PropsFormat)
@@ -968,7 +968,7 @@ Namespace ZENDEZO
                                             If Offset = 1 Then
                                                 ' Same rule as 536: efficacy first, at most one
                                                 ' count per replicate per look.
-                                                For i9 = 1 To Rank
+                                                For i9 = 1 To SimulationCount
                                                     If BetaHi(DelSp, Look - k0, i9) > .BE.HiBndZ(Look) Then
                                                         CountE += 1
                                                     ElseIf BetaHi(DelSp, Look - k0, i9) < .BFE.LoBndZ(Look) Then
@@ -976,7 +976,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             Else
-                                                For i9 = 1 To Rank
+                                                For i9 = 1 To SimulationCount
                                                     If Done1(i9) = 0 Then
                                                         If BetaHi(DelSp, Look - k0, i9) > .BE.HiBndZ(Look) Then
                                                             CountE += 1
@@ -996,8 +996,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            ProbE(Look) = CountE / Rank
-                                            ProbFE(Look) = CountFE / Rank
+                                            ProbE(Look) = CountE / SimulationCount
+                                            ProbFE(Look) = CountFE / SimulationCount
                                         End If
                                         RowValues(5) = FormatValue(Look, k0, ProbE(Look), PropsFormat)
                                         RowValues(7) = FormatValue(Look, k0, ProbFE(Look), PropsFormat)
@@ -1008,7 +1008,7 @@ Namespace ZENDEZO
                                             CountE = 0
                                             CountFE = 0
                                             If Offset = 1 Then
-                                                For i9 = 1 To Rank
+                                                For i9 = 1 To SimulationCount
                                                     If BetaHi(DelSp, Look - k0, i9) < .BE.LoBndZ(Look) Then
                                                         CountE += 1
                                                     ElseIf BetaHi(DelSp, Look - k0, i9) > .BFE.HiBndZ(Look) Then
@@ -1016,7 +1016,7 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             Else
-                                                For i9 = 1 To Rank
+                                                For i9 = 1 To SimulationCount
                                                     If Done1(i9) = 0 Then
                                                         If BetaHi(DelSp, Look - k0, i9) < .BE.LoBndZ(Look) Then
                                                             CountE += 1
@@ -1036,8 +1036,8 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            ProbE(Look) = CountE / Rank
-                                            ProbFE(Look) = CountFE / Rank
+                                            ProbE(Look) = CountE / SimulationCount
+                                            ProbFE(Look) = CountFE / SimulationCount
                                         End If
                                         RowValues(5) = FormatValue(Look, k0, ProbE(Look), PropsFormat)
                                         RowValues(7) = FormatValue(Look, k0, ProbFE(Look), PropsFormat)
@@ -1064,7 +1064,7 @@ Namespace ZENDEZO
                                             CountFH = 0
                                             ' Same pairwise exclusivity as 627.
                                             If Offset = 1 Then
-                                                For i9 = 1 To Rank
+                                                For i9 = 1 To SimulationCount
                                                     If BetaHi(DelSp, Look - k0, i9) > .BE.HiBndZ(Look) Then
                                                         CountE += 1
                                                     ElseIf BetaHi(DelSp, Look - k0, i9) < .BFE.LoBndZ(Look) Then
@@ -1079,7 +1079,7 @@ Namespace ZENDEZO
                                             Else
                                                 ' Same order and shared Done1 flag as 641; the
                                                 ' binding cases follow 655-677.
-                                                For i9 = 1 To Rank
+                                                For i9 = 1 To SimulationCount
                                                     If Done1(i9) = 0 Then
                                                         If BetaHi(DelSp, Look - k0, i9) > .BE.HiBndZ(Look) Then
                                                             CountE += 1
@@ -1126,10 +1126,10 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            ProbE(Look) = CountE / Rank
-                                            ProbFE(Look) = CountFE / Rank
-                                            ProbH(Look) = CountH / Rank
-                                            ProbFH(Look) = CountFH / Rank
+                                            ProbE(Look) = CountE / SimulationCount
+                                            ProbFE(Look) = CountFE / SimulationCount
+                                            ProbH(Look) = CountH / SimulationCount
+                                            ProbFH(Look) = CountFH / SimulationCount
                                         End If
                                         RowValues(5) = FormatValue(Look, k0, ProbE(Look), PropsFormat)
                                         RowValues(7) = FormatValue(Look, k0, ProbFE(Look), PropsFormat)
@@ -1148,7 +1148,7 @@ Namespace ZENDEZO
                                             ' Same pairwise exclusivity as 707, with the sides
                                             ' reversed.
                                             If Offset = 1 Then
-                                                For i9 = 1 To Rank
+                                                For i9 = 1 To SimulationCount
                                                     If BetaHi(DelSp, Look - k0, i9) < .BE.LoBndZ(Look) Then
                                                         CountE += 1
                                                     ElseIf BetaHi(DelSp, Look - k0, i9) > .BFE.HiBndZ(Look) Then
@@ -1162,7 +1162,7 @@ Namespace ZENDEZO
                                                 Next
                                             Else
                                                 ' Same order and binding cases as 721-735.
-                                                For i9 = 1 To Rank
+                                                For i9 = 1 To SimulationCount
                                                     If Done1(i9) = 0 Then
                                                         If BetaHi(DelSp, Look - k0, i9) < .BE.LoBndZ(Look) Then
                                                             CountE += 1
@@ -1209,10 +1209,10 @@ Namespace ZENDEZO
                                                     End If
                                                 Next
                                             End If
-                                            ProbE(Look) = CountE / Rank
-                                            ProbFE(Look) = CountFE / Rank
-                                            ProbH(Look) = CountH / Rank
-                                            ProbFH(Look) = CountFH / Rank
+                                            ProbE(Look) = CountE / SimulationCount
+                                            ProbFE(Look) = CountFE / SimulationCount
+                                            ProbH(Look) = CountH / SimulationCount
+                                            ProbFH(Look) = CountFH / SimulationCount
                                         End If
                                         RowValues(5) = FormatValue(Look, k0, ProbE(Look), PropsFormat)
                                         RowValues(7) = FormatValue(Look, k0, ProbFE(Look), PropsFormat)
@@ -1243,7 +1243,7 @@ Namespace ZENDEZO
                         If Status = 0 Or HeaderDone = 0 Then
                             HeaderDone = 1
                             AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1132646) & ListSamples.FormatNumberValue(_looks(k0).Del(DelSp).Delta, StringTable.ReadString(181898)), 0, ReportBuffer)
-                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(Rank, "0"), 0, ReportBuffer, 3)
+                            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(SimulationCount, "0"), 0, ReportBuffer, 3)
                             AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, ReportBuffer, 3)
                             If DelSp = 2 Then
                                 If k0 > 0 Then
@@ -1338,7 +1338,7 @@ Namespace ZENDEZO
                         Else
                             AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & _looks(k0).Del(DelSp).Delta, 0, ReportBuffer)
                         End If
-                        ' The replicate-count line shows fixed text in place of Rank, because no
+                        ' The replicate-count line shows fixed text in place of SimulationCount, because no
                         ' replicates run in this path.
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, StringTable.ReadString(167297), 0, ReportBuffer, 3)
                         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1118624), 0, _looks(0).AltHypoStr, 0, ReportBuffer, 3)

@@ -6,7 +6,7 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class GSTwoSurvNI
 
     ''' <summary>
-    ''' Runs _accrualStage simulated studies for each enabled delay, starting from look StudyNum.
+    ''' Runs _simulationCount simulated studies for each enabled delay, starting from look StudyNum.
     ''' When StudyNum &gt;= LookCount nothing is simulated and only the final results are reported.
     ''' Iterations is ByRef: on return it holds the row count of the last table written, which is
     ''' LookCount after the simulation branch and 1 after the final branch. If no delay is enabled,
@@ -100,8 +100,8 @@ Partial Public NotInheritable Class GSTwoSurvNI
             ' The middle index of SimStat counts remaining looks, not absolute looks: index
             ' LookIdx stands for look StudyNum + LookIdx. Example: LookCount 5 and StudyNum 2 give
             ' indices 1 to 3 for looks 3 to 5, and readers convert back with Look - StudyNum. The
-            ' last index is the simulated study, from 1 to _accrualStage.
-            ReDim SimStat(_looks(0).NumDels, LookCount - StudyNum, _accrualStage)
+            ' last index is the simulated study, from 1 to _simulationCount.
+            ReDim SimStat(_looks(0).NumDels, LookCount - StudyNum, _simulationCount)
             ReDim NoEventCount(_looks(0).NumDels, LookCount - StudyNum)
             ReDim EventSum1(_looks(0).NumDels, LookCount - StudyNum)
             ReDim EventSum2(_looks(0).NumDels, LookCount - StudyNum)
@@ -133,12 +133,12 @@ Partial Public NotInheritable Class GSTwoSurvNI
                     Lambda1A1 = _looks(0).Del(DelIdx).M1 : Lambda1B1 = _looks(0).Del(DelIdx).M2
                 End If
 
-                For SimIdx = 1 To _accrualStage
+                For SimIdx = 1 To _simulationCount
 
                     ' A progress line is written every 1000 simulated studies. With fewer than
                     ' 1000 studies, none is written.
                     If SimIdx Mod 1000 = 0 Then
-                        StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, "Number of Studies Complete = " & SimIdx.ToString & " of " & _accrualStage.ToString & ".")
+                        StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, "Number of Studies Complete = " & SimIdx.ToString & " of " & _simulationCount.ToString & ".")
                     End If
 
                     ' The arrays are re-created for every simulated study. Entries 1 to NTotal are
@@ -283,8 +283,8 @@ Partial Public NotInheritable Class GSTwoSurvNI
                 For LookIdx = 1 To LookCount - StudyNum
                     ' This turns the event totals into mean events per simulated study. Example:
                     ' 45,000 events over 1,000 studies give 45 at that look.
-                    EventSum1(DelIdx, LookIdx) = EventSum1(DelIdx, LookIdx) / _accrualStage
-                    EventSum2(DelIdx, LookIdx) = EventSum2(DelIdx, LookIdx) / _accrualStage
+                    EventSum1(DelIdx, LookIdx) = EventSum1(DelIdx, LookIdx) / _simulationCount
+                    EventSum2(DelIdx, LookIdx) = EventSum2(DelIdx, LookIdx) / _simulationCount
                 Next LookIdx
 
             Next DelIdx
@@ -314,7 +314,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
                     ' Else branch below reads them whenever _sampleSize is not 1, so _sampleSize
                     ' must be 0 or 1 here. They are re-created for each delay, so studies stopped
                     ' under one delay do not carry into the next.
-                    ReDim Stopped1(_accrualStage), Stopped2(_accrualStage)
+                    ReDim Stopped1(_simulationCount), Stopped2(_simulationCount)
                 End If
 
                 ' The proportion arrays are re-created for each delay. Looks up to StudyNum are
@@ -332,7 +332,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
                         HeaderDone = 1
 
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(StudyNum).Del(DelIdx).Delta, StringTable.ReadString(181898)), 0, _report)
-                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_accrualStage, 0), 0, _report, 3)
+                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_simulationCount, 0), 0, _report, 3)
                         AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, _report, 3)
 
                         NoEventTotal = 0
@@ -470,13 +470,13 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                         ' if it also crosses later, so these proportions can add
                                         ' up to more than the cumulative stopping share.
                                         If _sampleSize = 1 Then
-                                            For SimIdx = 1 To _accrualStage
+                                            For SimIdx = 1 To _simulationCount
                                                 If SimStat(DelIdx, Look - StudyNum, SimIdx) > .BE.HiBndZ(Look) Then
                                                     CntBE = CntBE + 1
                                                 End If
                                             Next SimIdx
                                         Else
-                                            For SimIdx = 1 To _accrualStage
+                                            For SimIdx = 1 To _simulationCount
                                                 ' In the sequential mode a simulated study is
                                                 ' counted at most once for a boundary. Stopped1 is
                                                 ' set at the first look where the study crosses and
@@ -497,20 +497,20 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                         ' number still running, so the figure is unconditional.
                                         ' Example: 10,000 studies with 230 first crossing at this
                                         ' look give 0.023.
-                                        PropBE(Look) = CntBE / _accrualStage
+                                        PropBE(Look) = CntBE / _simulationCount
                                     End If
                                 Else
                                     _rowValues(4) = ListSamples.FormatNumberValue(TenToMissing(.BE.LoBndZ(Look)), _colorName)
                                     If Look > StudyNum Then
                                         CntBE = 0
                                         If _sampleSize = 1 Then
-                                            For SimIdx = 1 To _accrualStage
+                                            For SimIdx = 1 To _simulationCount
                                                 If SimStat(DelIdx, Look - StudyNum, SimIdx) < .BE.LoBndZ(Look) Then
                                                     CntBE = CntBE + 1
                                                 End If
                                             Next SimIdx
                                         Else
-                                            For SimIdx = 1 To _accrualStage
+                                            For SimIdx = 1 To _simulationCount
                                                 If Stopped1(SimIdx) = 0 Then
                                                     If SimStat(DelIdx, Look - StudyNum, SimIdx) < .BE.LoBndZ(Look) Then
                                                         CntBE = CntBE + 1
@@ -519,7 +519,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                                 End If
                                             Next SimIdx
                                         End If
-                                        PropBE(Look) = CntBE / _accrualStage
+                                        PropBE(Look) = CntBE / _simulationCount
                                     End If
                                 End If
                                 ' For looks up to StudyNum, PropBE is still the 0 from the ReDim.
@@ -546,7 +546,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                             ' bound at this look is not also tested against BH.
                                             ' With strict comparisons, a statistic exactly equal
                                             ' to a boundary counts for neither.
-                                            For SimIdx = 1 To _accrualStage
+                                            For SimIdx = 1 To _simulationCount
                                                 If SimStat(DelIdx, Look - StudyNum, SimIdx) > .BE.HiBndZ(Look) Then
                                                     CntBE = CntBE + 1
                                                 ElseIf SimStat(DelIdx, Look - StudyNum, SimIdx) < .BH.LoBndZ(Look) Then
@@ -558,7 +558,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                             ' flags, Stopped1 and Stopped2. A study that already
                                             ' crossed one boundary is still counted the first time
                                             ' it crosses the other.
-                                            For SimIdx = 1 To _accrualStage
+                                            For SimIdx = 1 To _simulationCount
                                                 If Stopped1(SimIdx) = 0 Then
                                                     If SimStat(DelIdx, Look - StudyNum, SimIdx) > .BE.HiBndZ(Look) Then
                                                         CntBE = CntBE + 1
@@ -573,8 +573,8 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                                 End If
                                             Next SimIdx
                                         End If
-                                        PropBE(Look) = CntBE / _accrualStage
-                                        PropBH(Look) = CntBH / _accrualStage
+                                        PropBE(Look) = CntBE / _simulationCount
+                                        PropBH(Look) = CntBH / _simulationCount
                                     End If
                                     _rowValues(5) = FormatStageValue(Look, StudyNum, PropBE(Look), _propsFormat)
                                     _rowValues(7) = FormatStageValue(Look, StudyNum, PropBH(Look), _propsFormat)
@@ -585,7 +585,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                         CntBE = 0
                                         CntBH = 0
                                         If _sampleSize = 1 Then
-                                            For SimIdx = 1 To _accrualStage
+                                            For SimIdx = 1 To _simulationCount
                                                 If SimStat(DelIdx, Look - StudyNum, SimIdx) < .BE.LoBndZ(Look) Then
                                                     CntBE = CntBE + 1
                                                 ElseIf SimStat(DelIdx, Look - StudyNum, SimIdx) > .BH.HiBndZ(Look) Then
@@ -593,7 +593,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                                 End If
                                             Next SimIdx
                                         Else
-                                            For SimIdx = 1 To _accrualStage
+                                            For SimIdx = 1 To _simulationCount
                                                 If Stopped1(SimIdx) = 0 Then
                                                     If SimStat(DelIdx, Look - StudyNum, SimIdx) < .BE.LoBndZ(Look) Then
                                                         CntBE = CntBE + 1
@@ -608,8 +608,8 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                                 End If
                                             Next SimIdx
                                         End If
-                                        PropBE(Look) = CntBE / _accrualStage
-                                        PropBH(Look) = CntBH / _accrualStage
+                                        PropBE(Look) = CntBE / _simulationCount
+                                        PropBH(Look) = CntBH / _simulationCount
                                     End If
                                     _rowValues(5) = FormatStageValue(Look, StudyNum, PropBE(Look), _propsFormat)
                                     _rowValues(7) = FormatStageValue(Look, StudyNum, PropBH(Look), _propsFormat)
@@ -626,7 +626,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                         CntBE = 0
                                         CntBFE = 0
                                         If _sampleSize = 1 Then
-                                            For SimIdx = 1 To _accrualStage
+                                            For SimIdx = 1 To _simulationCount
                                                 If SimStat(DelIdx, Look - StudyNum, SimIdx) > .BE.HiBndZ(Look) Then
                                                     CntBE = CntBE + 1
                                                 ElseIf SimStat(DelIdx, Look - StudyNum, SimIdx) < .BFE.LoBndZ(Look) Then
@@ -634,7 +634,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                                 End If
                                             Next SimIdx
                                         Else
-                                            For SimIdx = 1 To _accrualStage
+                                            For SimIdx = 1 To _simulationCount
                                                 ' Efficacy is tested before futility on purpose. A
                                                 ' study that crosses efficacy at this look is
                                                 ' flagged first, so a futility test with Binding = 0
@@ -664,8 +664,8 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                                 End If
                                             Next SimIdx
                                         End If
-                                        PropBE(Look) = CntBE / _accrualStage
-                                        PropBFE(Look) = CntBFE / _accrualStage
+                                        PropBE(Look) = CntBE / _simulationCount
+                                        PropBFE(Look) = CntBFE / _simulationCount
                                     End If
                                     _rowValues(5) = FormatStageValue(Look, StudyNum, PropBE(Look), _propsFormat)
                                     _rowValues(7) = FormatStageValue(Look, StudyNum, PropBFE(Look), _propsFormat)
@@ -676,7 +676,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                         CntBE = 0
                                         CntBFE = 0
                                         If _sampleSize = 1 Then
-                                            For SimIdx = 1 To _accrualStage
+                                            For SimIdx = 1 To _simulationCount
                                                 If SimStat(DelIdx, Look - StudyNum, SimIdx) < .BE.LoBndZ(Look) Then
                                                     CntBE = CntBE + 1
                                                 ElseIf SimStat(DelIdx, Look - StudyNum, SimIdx) > .BFE.HiBndZ(Look) Then
@@ -684,7 +684,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                                 End If
                                             Next SimIdx
                                         Else
-                                            For SimIdx = 1 To _accrualStage
+                                            For SimIdx = 1 To _simulationCount
                                                 If Stopped1(SimIdx) = 0 Then
                                                     If SimStat(DelIdx, Look - StudyNum, SimIdx) < .BE.LoBndZ(Look) Then
                                                         CntBE = CntBE + 1
@@ -703,8 +703,8 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                                 End If
                                             Next SimIdx
                                         End If
-                                        PropBE(Look) = CntBE / _accrualStage
-                                        PropBFE(Look) = CntBFE / _accrualStage
+                                        PropBE(Look) = CntBE / _simulationCount
+                                        PropBFE(Look) = CntBFE / _simulationCount
                                     End If
                                     _rowValues(5) = FormatStageValue(Look, StudyNum, PropBE(Look), _propsFormat)
                                     _rowValues(7) = FormatStageValue(Look, StudyNum, PropBFE(Look), _propsFormat)
@@ -733,7 +733,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                         CntBH = 0
                                         CntBFH = 0
                                         If _sampleSize = 1 Then
-                                            For SimIdx = 1 To _accrualStage
+                                            For SimIdx = 1 To _simulationCount
                                                 If SimStat(DelIdx, Look - StudyNum, SimIdx) > .BE.HiBndZ(Look) Then
                                                     CntBE = CntBE + 1
                                                 ElseIf SimStat(DelIdx, Look - StudyNum, SimIdx) < .BFE.LoBndZ(Look) Then
@@ -749,7 +749,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                                 End If
                                             Next SimIdx
                                         Else
-                                            For SimIdx = 1 To _accrualStage
+                                            For SimIdx = 1 To _simulationCount
                                                 If Stopped1(SimIdx) = 0 Then
                                                     If SimStat(DelIdx, Look - StudyNum, SimIdx) > .BE.HiBndZ(Look) Then
                                                         CntBE = CntBE + 1
@@ -807,10 +807,10 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                                 End If
                                             Next SimIdx
                                         End If
-                                        PropBE(Look) = CntBE / _accrualStage
-                                        PropBFE(Look) = CntBFE / _accrualStage
-                                        PropBH(Look) = CntBH / _accrualStage
-                                        PropBFH(Look) = CntBFH / _accrualStage
+                                        PropBE(Look) = CntBE / _simulationCount
+                                        PropBFE(Look) = CntBFE / _simulationCount
+                                        PropBH(Look) = CntBH / _simulationCount
+                                        PropBFH(Look) = CntBFH / _simulationCount
                                     End If
                                     _rowValues(5) = FormatStageValue(Look, StudyNum, PropBE(Look), _propsFormat)
                                     _rowValues(7) = FormatStageValue(Look, StudyNum, PropBFE(Look), _propsFormat)
@@ -829,7 +829,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                         CntBH = 0
                                         CntBFH = 0
                                         If _sampleSize = 1 Then
-                                            For SimIdx = 1 To _accrualStage
+                                            For SimIdx = 1 To _simulationCount
                                                 If SimStat(DelIdx, Look - StudyNum, SimIdx) < .BE.LoBndZ(Look) Then
                                                     CntBE = CntBE + 1
                                                 ElseIf SimStat(DelIdx, Look - StudyNum, SimIdx) > .BFE.HiBndZ(Look) Then
@@ -842,7 +842,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                                 End If
                                             Next SimIdx
                                         Else
-                                            For SimIdx = 1 To _accrualStage
+                                            For SimIdx = 1 To _simulationCount
                                                 If Stopped1(SimIdx) = 0 Then
                                                     If SimStat(DelIdx, Look - StudyNum, SimIdx) < .BE.LoBndZ(Look) Then
                                                         CntBE = CntBE + 1
@@ -889,10 +889,10 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                                 End If
                                             Next SimIdx
                                         End If
-                                        PropBE(Look) = CntBE / _accrualStage
-                                        PropBFE(Look) = CntBFE / _accrualStage
-                                        PropBH(Look) = CntBH / _accrualStage
-                                        PropBFH(Look) = CntBFH / _accrualStage
+                                        PropBE(Look) = CntBE / _simulationCount
+                                        PropBFE(Look) = CntBFE / _simulationCount
+                                        PropBH(Look) = CntBH / _simulationCount
+                                        PropBFH(Look) = CntBFH / _simulationCount
                                     End If
                                     _rowValues(5) = FormatStageValue(Look, StudyNum, PropBE(Look), _propsFormat)
                                     _rowValues(7) = FormatStageValue(Look, StudyNum, PropBFE(Look), _propsFormat)
@@ -911,7 +911,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                         CntBE = 0
                                         CntBFE = 0
                                         If _sampleSize = 1 Then
-                                            For SimIdx = 1 To _accrualStage
+                                            For SimIdx = 1 To _simulationCount
                                                 If SimStat(DelIdx, Look - StudyNum, SimIdx) > .BE.HiBndZ(Look) Then
                                                     CntBE = CntBE + 1
                                                 ElseIf SimStat(DelIdx, Look - StudyNum, SimIdx) < .BFE.LoBndZ(Look) Then
@@ -921,7 +921,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                         Else
                                             ' Design 7 follows the same counting rules as design
                                             ' 4, including the BFE.Binding handling.
-                                            For SimIdx = 1 To _accrualStage
+                                            For SimIdx = 1 To _simulationCount
                                                 If Stopped1(SimIdx) = 0 Then
                                                     If SimStat(DelIdx, Look - StudyNum, SimIdx) > .BE.HiBndZ(Look) Then
                                                         CntBE = CntBE + 1
@@ -940,8 +940,8 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                                 End If
                                             Next SimIdx
                                         End If
-                                        PropBE(Look) = CntBE / _accrualStage
-                                        PropBFE(Look) = CntBFE / _accrualStage
+                                        PropBE(Look) = CntBE / _simulationCount
+                                        PropBFE(Look) = CntBFE / _simulationCount
                                     End If
                                     _rowValues(5) = FormatStageValue(Look, StudyNum, PropBE(Look), _propsFormat)
                                     _rowValues(7) = FormatStageValue(Look, StudyNum, PropBFE(Look), _propsFormat)
@@ -952,7 +952,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                         CntBE = 0
                                         CntBFE = 0
                                         If _sampleSize = 1 Then
-                                            For SimIdx = 1 To _accrualStage
+                                            For SimIdx = 1 To _simulationCount
                                                 If SimStat(DelIdx, Look - StudyNum, SimIdx) < .BE.LoBndZ(Look) Then
                                                     CntBE = CntBE + 1
                                                 ElseIf SimStat(DelIdx, Look - StudyNum, SimIdx) > .BFE.HiBndZ(Look) Then
@@ -960,7 +960,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                                 End If
                                             Next SimIdx
                                         Else
-                                            For SimIdx = 1 To _accrualStage
+                                            For SimIdx = 1 To _simulationCount
                                                 If Stopped1(SimIdx) = 0 Then
                                                     If SimStat(DelIdx, Look - StudyNum, SimIdx) < .BE.LoBndZ(Look) Then
                                                         CntBE = CntBE + 1
@@ -979,8 +979,8 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                                 End If
                                             Next SimIdx
                                         End If
-                                        PropBE(Look) = CntBE / _accrualStage
-                                        PropBFE(Look) = CntBFE / _accrualStage
+                                        PropBE(Look) = CntBE / _simulationCount
+                                        PropBFE(Look) = CntBFE / _simulationCount
                                     End If
                                     _rowValues(5) = FormatStageValue(Look, StudyNum, PropBE(Look), _propsFormat)
                                     _rowValues(7) = FormatStageValue(Look, StudyNum, PropBFE(Look), _propsFormat)
@@ -1004,7 +1004,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                         CntBH = 0
                                         CntBFH = 0
                                         If _sampleSize = 1 Then
-                                            For SimIdx = 1 To _accrualStage
+                                            For SimIdx = 1 To _simulationCount
                                                 If SimStat(DelIdx, Look - StudyNum, SimIdx) > .BE.HiBndZ(Look) Then
                                                     CntBE = CntBE + 1
                                                 ElseIf SimStat(DelIdx, Look - StudyNum, SimIdx) < .BFE.LoBndZ(Look) Then
@@ -1017,7 +1017,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                                 End If
                                             Next SimIdx
                                         Else
-                                            For SimIdx = 1 To _accrualStage
+                                            For SimIdx = 1 To _simulationCount
                                                 If Stopped1(SimIdx) = 0 Then
                                                     If SimStat(DelIdx, Look - StudyNum, SimIdx) > .BE.HiBndZ(Look) Then
                                                         CntBE = CntBE + 1
@@ -1066,10 +1066,10 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                                 End If
                                             Next SimIdx
                                         End If
-                                        PropBE(Look) = CntBE / _accrualStage
-                                        PropBFE(Look) = CntBFE / _accrualStage
-                                        PropBH(Look) = CntBH / _accrualStage
-                                        PropBFH(Look) = CntBFH / _accrualStage
+                                        PropBE(Look) = CntBE / _simulationCount
+                                        PropBFE(Look) = CntBFE / _simulationCount
+                                        PropBH(Look) = CntBH / _simulationCount
+                                        PropBFH(Look) = CntBFH / _simulationCount
                                     End If
                                     _rowValues(5) = FormatStageValue(Look, StudyNum, PropBE(Look), _propsFormat)
                                     _rowValues(7) = FormatStageValue(Look, StudyNum, PropBFE(Look), _propsFormat)
@@ -1086,7 +1086,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                         CntBH = 0
                                         CntBFH = 0
                                         If _sampleSize = 1 Then
-                                            For SimIdx = 1 To _accrualStage
+                                            For SimIdx = 1 To _simulationCount
                                                 If SimStat(DelIdx, Look - StudyNum, SimIdx) < .BE.LoBndZ(Look) Then
                                                     CntBE = CntBE + 1
                                                 ElseIf SimStat(DelIdx, Look - StudyNum, SimIdx) > .BFE.HiBndZ(Look) Then
@@ -1099,7 +1099,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                                 End If
                                             Next SimIdx
                                         Else
-                                            For SimIdx = 1 To _accrualStage
+                                            For SimIdx = 1 To _simulationCount
                                                 If Stopped1(SimIdx) = 0 Then
                                                     If SimStat(DelIdx, Look - StudyNum, SimIdx) < .BE.LoBndZ(Look) Then
                                                         CntBE = CntBE + 1
@@ -1146,10 +1146,10 @@ Partial Public NotInheritable Class GSTwoSurvNI
                                                 End If
                                             Next SimIdx
                                         End If
-                                        PropBE(Look) = CntBE / _accrualStage
-                                        PropBFE(Look) = CntBFE / _accrualStage
-                                        PropBH(Look) = CntBH / _accrualStage
-                                        PropBFH(Look) = CntBFH / _accrualStage
+                                        PropBE(Look) = CntBE / _simulationCount
+                                        PropBFE(Look) = CntBFE / _simulationCount
+                                        PropBH(Look) = CntBH / _simulationCount
+                                        PropBFH(Look) = CntBFH / _simulationCount
                                     End If
                                     _rowValues(5) = FormatStageValue(Look, StudyNum, PropBE(Look), _propsFormat)
                                     _rowValues(7) = FormatStageValue(Look, StudyNum, PropBFE(Look), _propsFormat)
@@ -1183,7 +1183,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
                         HeaderDone = 1
 
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1132646) & ListSamples.FormatNumberValue(_looks(StudyNum).Del(DelIdx).Delta, StringTable.ReadString(181898)), 0, _report)
-                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_accrualStage, 0), 0, _report, 3)
+                        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_simulationCount, 0), 0, _report, 3)
                         AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, _report, 3)
 
                         If DelIdx = 2 Then

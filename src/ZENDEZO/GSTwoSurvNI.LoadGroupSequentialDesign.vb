@@ -124,10 +124,10 @@ Partial Public NotInheritable Class GSTwoSurvNI
             _printSpendFlag = _panelObjects(312).V(0)
         End If
 
-        _accrualStage = _panelObjects(320).V(0)
+        _simulationCount = _panelObjects(320).V(0)
         ' An accrual stage below 2 is replaced by 1000.
-        If _accrualStage < 2 Then
-            _accrualStage = 1000
+        If _simulationCount < 2 Then
+            _simulationCount = 1000
         End If
         _sampleSize = _panelObjects(321).V(0)
 

@@ -120,7 +120,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
     Private _interimLook As Integer
     Private _finalLook As Integer
     Private _looksRemaining As Integer
-    Private _accrualStage As Integer
+    Private _simulationCount As Integer
     Private _eventStage As Integer
     Private _censorCount As Integer
     Private _followUpMonths As Integer

@@ -131,11 +131,11 @@ Partial Public NotInheritable Class GSTwoSurvSM
          _hasNinthPanel = _panelObjects(312).V(0)
       End If
 
-      _padding = _panelObjects(320).V(0)
+      _simulationCount = _panelObjects(320).V(0)
 
       ' Values below 2 fall back to 1000, so 0 or 1 becomes 1000.
-      If _padding < 2 Then
-         _padding = 1000
+      If _simulationCount < 2 Then
+         _simulationCount = 1000
       End If
 
       _groupIndex = _panelObjects(321).V(0)

@@ -4,7 +4,7 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class GSTwoSurvSM
 	''' <summary>
 	''' Simulates the rest of the trial from stage R, where R is the number of looks already done,
-	''' and writes the report tables. For each effect setting, _padding replicates extend the
+	''' and writes the report tables. For each effect setting, _simulationCount replicates extend the
 	''' observed follow-up, add the remaining subjects, and compute the statistic at every remaining
 	''' look. It then writes two tables: the fraction of replicates crossing each efficacy, harm and
 	''' futility boundary per look, and the sample sizes, events and times. R2 comes back as the row
@@ -69,7 +69,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 			' Every replicate's statistic is kept, indexed by effect, look offset and replicate,
 			' because the boundary counts below need the whole set per look. The other three
 			' arrays hold per-look totals. Index 0 in each dimension is unused.
-			ReDim PowerSumTemp(_looks(0).NumDels, LookCount - R, _padding)
+			ReDim PowerSumTemp(_looks(0).NumDels, LookCount - R, _simulationCount)
 			ReDim RejectCount(_looks(0).NumDels, LookCount - R)
 			ReDim Delta1Sum(_looks(0).NumDels, LookCount - R)
 			ReDim Delta2Sum(_looks(0).NumDels, LookCount - R)
@@ -102,13 +102,13 @@ Partial Public NotInheritable Class GSTwoSurvSM
 					Delta2 = _looks(0).Del(DelNum).M2
 				End If
 
-				For Iter = 1 To _padding
+				For Iter = 1 To _simulationCount
 
 					' Writes a progress line to the notes box of _panelForm every 1000 replicates.
 					If (Iter Mod 1000 = 0) Then
 						With _panelForm
 							Dim MyRichText As RichTextBox = .RichTextBox_Notes
-							StyleMapper.AppendLine(MyRichText, StringTable.ReadString(1124510) & Iter.ToString() & StringTable.ReadString(49839) & _padding.ToString() & StringTable.ReadString(37224))
+							StyleMapper.AppendLine(MyRichText, StringTable.ReadString(1124510) & Iter.ToString() & StringTable.ReadString(49839) & _simulationCount.ToString() & StringTable.ReadString(37224))
 							.RichTextBox_Notes = MyRichText
 						End With
 					End If
@@ -235,10 +235,10 @@ Partial Public NotInheritable Class GSTwoSurvSM
 				Next
 
 				For K = 1 To LookCount - R
-					' Turns the sums into means over _padding replicates. When _padding is 0, the
+					' Turns the sums into means over _simulationCount replicates. When _simulationCount is 0, the
 					' loops above do not run and these become NaN.
-					Delta1Sum(DelNum, K) = Delta1Sum(DelNum, K) / _padding
-					Delta2Sum(DelNum, K) = Delta2Sum(DelNum, K) / _padding
+					Delta1Sum(DelNum, K) = Delta1Sum(DelNum, K) / _simulationCount
+					Delta2Sum(DelNum, K) = Delta2Sum(DelNum, K) / _simulationCount
 				Next
 
 			Next DelNum
@@ -260,10 +260,10 @@ Partial Public NotInheritable Class GSTwoSurvSM
 					' counted at a later one, and each per-look fraction is the chance of stopping
 					' first at that look. The _groupIndex = 1 branches below never read these
 					' arrays and count every look on its own.
-					ReDim Reject(_padding)
-					ReDim RejectLo(_padding)
-					ReDim RejectM(_padding)
-					ReDim RejectN(_padding)
+					ReDim Reject(_simulationCount)
+					ReDim RejectLo(_simulationCount)
+					ReDim RejectM(_simulationCount)
+					ReDim RejectN(_simulationCount)
 				End If
 
 				ReDim BoundHiPlot(LookCount)
@@ -279,7 +279,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 					If (R2 = 0 Or HeaderFlag = 0) Then
 						HeaderFlag = 1
 						AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(_looks(R).Del(DelNum).Delta, StringTable.ReadString(181898)), 0, _report)
-						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_padding, 0), 0, _report, 3)
+						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_simulationCount, 0), 0, _report, 3)
 						AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, _report, 3)
 						RejectTotal = 0
 						RejectStr = ""
@@ -410,13 +410,13 @@ Partial Public NotInheritable Class GSTwoSurvSM
 									If (LookNum > R) Then
 										EffCount = 0
 										If (_groupIndex = 1) Then
-											For SimNum = 1 To _padding
+											For SimNum = 1 To _simulationCount
 												If (PowerSumTemp(DelNum, LookNum - R, SimNum) > .BE.HiBndZ(LookNum)) Then
 													EffCount += 1
 												End If
 											Next
 										Else
-											For SimNum = 1 To _padding
+											For SimNum = 1 To _simulationCount
 												If Reject(SimNum) = 0 Then
 													If (PowerSumTemp(DelNum, LookNum - R, SimNum) > .BE.HiBndZ(LookNum)) Then
 														EffCount += 1
@@ -427,20 +427,20 @@ Partial Public NotInheritable Class GSTwoSurvSM
 										End If
 										' Example: 250 of 10,000 replicates crossing at this look
 										' give 0.025. Looks up to R keep the 0 left by ReDim.
-										BoundHiPlot(LookNum) = EffCount / _padding
+										BoundHiPlot(LookNum) = EffCount / _simulationCount
 									End If
 								Else
 									_cells(4) = ListSamples.FormatNumberValue(TenToMissing(.BE.LoBndZ(LookNum)), _caption)
 									If (LookNum > R) Then
 										EffCount = 0
 										If (_groupIndex = 1) Then
-											For SimNum = 1 To _padding
+											For SimNum = 1 To _simulationCount
 												If (PowerSumTemp(DelNum, LookNum - R, SimNum) < .BE.LoBndZ(LookNum)) Then
 													EffCount += 1
 												End If
 											Next
 										Else
-											For SimNum = 1 To _padding
+											For SimNum = 1 To _simulationCount
 												If Reject(SimNum) = 0 Then
 													If (PowerSumTemp(DelNum, LookNum - R, SimNum) < .BE.LoBndZ(LookNum)) Then
 														EffCount += 1
@@ -449,7 +449,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 												End If
 											Next
 										End If
-										BoundHiPlot(LookNum) = EffCount / _padding
+										BoundHiPlot(LookNum) = EffCount / _simulationCount
 									End If
 								End If
 							End With
@@ -472,7 +472,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 										' replicate at one look. No flags carry over, so the same
 										' replicate can be counted again at later looks.
 										If (_groupIndex = 1) Then
-											For SimNum = 1 To _padding
+											For SimNum = 1 To _simulationCount
 												If (PowerSumTemp(DelNum, LookNum - R, SimNum) > .BE.HiBndZ(LookNum)) Then
 													EffCount += 1
 												ElseIf (PowerSumTemp(DelNum, LookNum - R, SimNum) < .BH.LoBndZ(LookNum)) Then
@@ -480,7 +480,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 												End If
 											Next
 										Else
-											For SimNum = 1 To _padding
+											For SimNum = 1 To _simulationCount
 												If Reject(SimNum) = 0 Then
 													If (PowerSumTemp(DelNum, LookNum - R, SimNum) > .BE.HiBndZ(LookNum)) Then
 														EffCount += 1
@@ -499,8 +499,8 @@ Partial Public NotInheritable Class GSTwoSurvSM
 												End If
 											Next
 										End If
-										BoundHiPlot(LookNum) = EffCount / _padding
-										BoundLoPlot(LookNum) = HarmCount / _padding
+										BoundHiPlot(LookNum) = EffCount / _simulationCount
+										BoundLoPlot(LookNum) = HarmCount / _simulationCount
 									End If
 									_cells(5) = FormatValue(LookNum, R, BoundHiPlot(LookNum), _percentFormat)
 									_cells(7) = FormatValue(LookNum, R, BoundLoPlot(LookNum), _percentFormat)
@@ -511,7 +511,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 										EffCount = 0
 										HarmCount = 0
 										If (_groupIndex = 1) Then
-											For SimNum = 1 To _padding
+											For SimNum = 1 To _simulationCount
 												If (PowerSumTemp(DelNum, LookNum - R, SimNum) < .BE.LoBndZ(LookNum)) Then
 													EffCount += 1
 												ElseIf (PowerSumTemp(DelNum, LookNum - R, SimNum) > .BH.HiBndZ(LookNum)) Then
@@ -519,7 +519,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 												End If
 											Next
 										Else
-											For SimNum = 1 To _padding
+											For SimNum = 1 To _simulationCount
 												If Reject(SimNum) = 0 Then
 													If (PowerSumTemp(DelNum, LookNum - R, SimNum) < .BE.LoBndZ(LookNum)) Then
 														EffCount += 1
@@ -534,8 +534,8 @@ Partial Public NotInheritable Class GSTwoSurvSM
 												End If
 											Next
 										End If
-										BoundHiPlot(LookNum) = EffCount / _padding
-										BoundLoPlot(LookNum) = HarmCount / _padding
+										BoundHiPlot(LookNum) = EffCount / _simulationCount
+										BoundLoPlot(LookNum) = HarmCount / _simulationCount
 									End If
 									_cells(5) = FormatValue(LookNum, R, BoundHiPlot(LookNum), _percentFormat)
 									_cells(7) = FormatValue(LookNum, R, BoundLoPlot(LookNum), _percentFormat)
@@ -551,7 +551,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 										EffCount = 0
 										FutCount = 0
 										If (_groupIndex = 1) Then
-											For SimNum = 1 To _padding
+											For SimNum = 1 To _simulationCount
 												If (PowerSumTemp(DelNum, LookNum - R, SimNum) > .BE.HiBndZ(LookNum)) Then
 													EffCount += 1
 												ElseIf (PowerSumTemp(DelNum, LookNum - R, SimNum) < .BFE.LoBndZ(LookNum)) Then
@@ -559,7 +559,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 												End If
 											Next
 										Else
-											For SimNum = 1 To _padding
+											For SimNum = 1 To _simulationCount
 												If Reject(SimNum) = 0 Then
 													If (PowerSumTemp(DelNum, LookNum - R, SimNum) > .BE.HiBndZ(LookNum)) Then
 														EffCount += 1
@@ -585,8 +585,8 @@ Partial Public NotInheritable Class GSTwoSurvSM
 												End If
 											Next
 										End If
-										BoundHiPlot(LookNum) = EffCount / _padding
-										BoundFutPlot(LookNum) = FutCount / _padding
+										BoundHiPlot(LookNum) = EffCount / _simulationCount
+										BoundFutPlot(LookNum) = FutCount / _simulationCount
 									End If
 									_cells(5) = FormatValue(LookNum, R, BoundHiPlot(LookNum), _percentFormat)
 									_cells(7) = FormatValue(LookNum, R, BoundFutPlot(LookNum), _percentFormat)
@@ -597,7 +597,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 										EffCount = 0
 										FutCount = 0
 										If (_groupIndex = 1) Then
-											For SimNum = 1 To _padding
+											For SimNum = 1 To _simulationCount
 												If (PowerSumTemp(DelNum, LookNum - R, SimNum) < .BE.LoBndZ(LookNum)) Then
 													EffCount += 1
 												ElseIf (PowerSumTemp(DelNum, LookNum - R, SimNum) > .BFE.HiBndZ(LookNum)) Then
@@ -605,7 +605,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 												End If
 											Next
 										Else
-											For SimNum = 1 To _padding
+											For SimNum = 1 To _simulationCount
 												If Reject(SimNum) = 0 Then
 													If (PowerSumTemp(DelNum, LookNum - R, SimNum) < .BE.LoBndZ(LookNum)) Then
 														EffCount += 1
@@ -626,8 +626,8 @@ Partial Public NotInheritable Class GSTwoSurvSM
 												End If
 											Next
 										End If
-										BoundHiPlot(LookNum) = EffCount / _padding
-										BoundFutPlot(LookNum) = FutCount / _padding
+										BoundHiPlot(LookNum) = EffCount / _simulationCount
+										BoundFutPlot(LookNum) = FutCount / _simulationCount
 									End If
 									_cells(5) = FormatValue(LookNum, R, BoundHiPlot(LookNum), _percentFormat)
 									_cells(7) = FormatValue(LookNum, R, BoundFutPlot(LookNum), _percentFormat)
@@ -655,7 +655,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 										' can add to both pairs at the same look, and can count
 										' again at every later look.
 										If (_groupIndex = 1) Then
-											For SimNum = 1 To _padding
+											For SimNum = 1 To _simulationCount
 												If (PowerSumTemp(DelNum, LookNum - R, SimNum) > .BE.HiBndZ(LookNum)) Then
 													EffCount += 1
 												ElseIf (PowerSumTemp(DelNum, LookNum - R, SimNum) < .BFE.LoBndZ(LookNum)) Then
@@ -672,7 +672,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 											' harm, then futility, and each step skips replicates
 											' already marked. A replicate is therefore credited to
 											' at most one of the reasons that stop it.
-											For SimNum = 1 To _padding
+											For SimNum = 1 To _simulationCount
 												If Reject(SimNum) = 0 Then
 													If (PowerSumTemp(DelNum, LookNum - R, SimNum) > .BE.HiBndZ(LookNum)) Then
 														EffCount += 1
@@ -730,10 +730,10 @@ Partial Public NotInheritable Class GSTwoSurvSM
 												End If
 											Next
 										End If
-										BoundHiPlot(LookNum) = EffCount / _padding
-										BoundFutPlot(LookNum) = FutCount / _padding
-										BoundLoPlot(LookNum) = HarmCount / _padding
-										BoundFutLoPlot(LookNum) = FutHarmCount / _padding
+										BoundHiPlot(LookNum) = EffCount / _simulationCount
+										BoundFutPlot(LookNum) = FutCount / _simulationCount
+										BoundLoPlot(LookNum) = HarmCount / _simulationCount
+										BoundFutLoPlot(LookNum) = FutHarmCount / _simulationCount
 									End If
 									_cells(5) = FormatValue(LookNum, R, BoundHiPlot(LookNum), _percentFormat)
 									_cells(7) = FormatValue(LookNum, R, BoundFutPlot(LookNum), _percentFormat)
@@ -750,7 +750,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 										HarmCount = 0
 										FutHarmCount = 0
 										If (_groupIndex = 1) Then
-											For SimNum = 1 To _padding
+											For SimNum = 1 To _simulationCount
 												If (PowerSumTemp(DelNum, LookNum - R, SimNum) < .BE.LoBndZ(LookNum)) Then
 													EffCount += 1
 												ElseIf (PowerSumTemp(DelNum, LookNum - R, SimNum) > .BFE.HiBndZ(LookNum)) Then
@@ -763,7 +763,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 												End If
 											Next
 										Else
-											For SimNum = 1 To _padding
+											For SimNum = 1 To _simulationCount
 												If Reject(SimNum) = 0 Then
 													If (PowerSumTemp(DelNum, LookNum - R, SimNum) < .BE.LoBndZ(LookNum)) Then
 														EffCount += 1
@@ -814,10 +814,10 @@ Partial Public NotInheritable Class GSTwoSurvSM
 												End If
 											Next
 										End If
-										BoundHiPlot(LookNum) = EffCount / _padding
-										BoundFutPlot(LookNum) = FutCount / _padding
-										BoundLoPlot(LookNum) = HarmCount / _padding
-										BoundFutLoPlot(LookNum) = FutHarmCount / _padding
+										BoundHiPlot(LookNum) = EffCount / _simulationCount
+										BoundFutPlot(LookNum) = FutCount / _simulationCount
+										BoundLoPlot(LookNum) = HarmCount / _simulationCount
+										BoundFutLoPlot(LookNum) = FutHarmCount / _simulationCount
 									End If
 									_cells(5) = FormatValue(LookNum, R, BoundHiPlot(LookNum), _percentFormat)
 									_cells(7) = FormatValue(LookNum, R, BoundFutPlot(LookNum), _percentFormat)
@@ -835,7 +835,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 										EffCount = 0
 										FutCount = 0
 										If (_groupIndex = 1) Then
-											For SimNum = 1 To _padding
+											For SimNum = 1 To _simulationCount
 												If (PowerSumTemp(DelNum, LookNum - R, SimNum) > .BE.HiBndZ(LookNum)) Then
 													EffCount += 1
 												ElseIf (PowerSumTemp(DelNum, LookNum - R, SimNum) < .BFE.LoBndZ(LookNum)) Then
@@ -843,7 +843,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 												End If
 											Next
 										Else
-											For SimNum = 1 To _padding
+											For SimNum = 1 To _simulationCount
 												If Reject(SimNum) = 0 Then
 													If (PowerSumTemp(DelNum, LookNum - R, SimNum) > .BE.HiBndZ(LookNum)) Then
 														EffCount += 1
@@ -862,8 +862,8 @@ Partial Public NotInheritable Class GSTwoSurvSM
 												End If
 											Next
 										End If
-										BoundHiPlot(LookNum) = EffCount / _padding
-										BoundFutPlot(LookNum) = FutCount / _padding
+										BoundHiPlot(LookNum) = EffCount / _simulationCount
+										BoundFutPlot(LookNum) = FutCount / _simulationCount
 									End If
 									_cells(5) = FormatValue(LookNum, R, BoundHiPlot(LookNum), _percentFormat)
 									_cells(7) = FormatValue(LookNum, R, BoundFutPlot(LookNum), _percentFormat)
@@ -874,7 +874,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 										EffCount = 0
 										FutCount = 0
 										If (_groupIndex = 1) Then
-											For SimNum = 1 To _padding
+											For SimNum = 1 To _simulationCount
 												If (PowerSumTemp(DelNum, LookNum - R, SimNum) < .BE.LoBndZ(LookNum)) Then
 													EffCount += 1
 												ElseIf (PowerSumTemp(DelNum, LookNum - R, SimNum) > .BFE.HiBndZ(LookNum)) Then
@@ -882,7 +882,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 												End If
 											Next
 										Else
-											For SimNum = 1 To _padding
+											For SimNum = 1 To _simulationCount
 												If Reject(SimNum) = 0 Then
 													If (PowerSumTemp(DelNum, LookNum - R, SimNum) < .BE.LoBndZ(LookNum)) Then
 														EffCount += 1
@@ -901,8 +901,8 @@ Partial Public NotInheritable Class GSTwoSurvSM
 												End If
 											Next
 										End If
-										BoundHiPlot(LookNum) = EffCount / _padding
-										BoundFutPlot(LookNum) = FutCount / _padding
+										BoundHiPlot(LookNum) = EffCount / _simulationCount
+										BoundFutPlot(LookNum) = FutCount / _simulationCount
 									End If
 									_cells(5) = FormatValue(LookNum, R, BoundHiPlot(LookNum), _percentFormat)
 									_cells(7) = FormatValue(LookNum, R, BoundFutPlot(LookNum), _percentFormat)
@@ -925,7 +925,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 										HarmCount = 0
 										FutHarmCount = 0
 										If (_groupIndex = 1) Then
-											For SimNum = 1 To _padding
+											For SimNum = 1 To _simulationCount
 												If (PowerSumTemp(DelNum, LookNum - R, SimNum) > .BE.HiBndZ(LookNum)) Then
 													EffCount += 1
 												ElseIf (PowerSumTemp(DelNum, LookNum - R, SimNum) < .BFE.LoBndZ(LookNum)) Then
@@ -938,7 +938,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 												End If
 											Next
 										Else
-											For SimNum = 1 To _padding
+											For SimNum = 1 To _simulationCount
 												If Reject(SimNum) = 0 Then
 													If (PowerSumTemp(DelNum, LookNum - R, SimNum) > .BE.HiBndZ(LookNum)) Then
 														EffCount += 1
@@ -985,10 +985,10 @@ Partial Public NotInheritable Class GSTwoSurvSM
 												End If
 											Next
 										End If
-										BoundHiPlot(LookNum) = EffCount / _padding
-										BoundFutPlot(LookNum) = FutCount / _padding
-										BoundLoPlot(LookNum) = HarmCount / _padding
-										BoundFutLoPlot(LookNum) = FutHarmCount / _padding
+										BoundHiPlot(LookNum) = EffCount / _simulationCount
+										BoundFutPlot(LookNum) = FutCount / _simulationCount
+										BoundLoPlot(LookNum) = HarmCount / _simulationCount
+										BoundFutLoPlot(LookNum) = FutHarmCount / _simulationCount
 									End If
 									_cells(5) = FormatValue(LookNum, R, BoundHiPlot(LookNum), _percentFormat)
 									_cells(7) = FormatValue(LookNum, R, BoundFutPlot(LookNum), _percentFormat)
@@ -1005,7 +1005,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 										HarmCount = 0
 										FutHarmCount = 0
 										If (_groupIndex = 1) Then
-											For SimNum = 1 To _padding
+											For SimNum = 1 To _simulationCount
 												If (PowerSumTemp(DelNum, LookNum - R, SimNum) < .BE.LoBndZ(LookNum)) Then
 													EffCount += 1
 												ElseIf (PowerSumTemp(DelNum, LookNum - R, SimNum) > .BFE.HiBndZ(LookNum)) Then
@@ -1018,7 +1018,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 												End If
 											Next
 										Else
-											For SimNum = 1 To _padding
+											For SimNum = 1 To _simulationCount
 												If Reject(SimNum) = 0 Then
 													If (PowerSumTemp(DelNum, LookNum - R, SimNum) < .BE.LoBndZ(LookNum)) Then
 														EffCount += 1
@@ -1065,10 +1065,10 @@ Partial Public NotInheritable Class GSTwoSurvSM
 												End If
 											Next
 										End If
-										BoundHiPlot(LookNum) = EffCount / _padding
-										BoundFutPlot(LookNum) = FutCount / _padding
-										BoundLoPlot(LookNum) = HarmCount / _padding
-										BoundFutLoPlot(LookNum) = FutHarmCount / _padding
+										BoundHiPlot(LookNum) = EffCount / _simulationCount
+										BoundFutPlot(LookNum) = FutCount / _simulationCount
+										BoundLoPlot(LookNum) = HarmCount / _simulationCount
+										BoundFutLoPlot(LookNum) = FutHarmCount / _simulationCount
 									End If
 									_cells(5) = FormatValue(LookNum, R, BoundHiPlot(LookNum), _percentFormat)
 									_cells(7) = FormatValue(LookNum, R, BoundFutPlot(LookNum), _percentFormat)
@@ -1095,7 +1095,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 					If (R2 = 0 Or HeaderFlag = 0) Then
 						HeaderFlag = 1
 						AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1132646) & ListSamples.FormatNumberValue(_looks(R).Del(DelNum).Delta, StringTable.ReadString(181898)), 0, _report)
-						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_padding, 0), 0, _report, 3)
+						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(_simulationCount, 0), 0, _report, 3)
 						AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(_randomSeed, _seedWasGenerated, StringTable.ReadString(532631)), 0, _report, 3)
 						If (DelNum = 2) Then
 							If (R > 0) Then

@@ -133,7 +133,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
     Private _colorIndex As Integer
     Private _fontSize As Integer
     Private _spacing As Integer
-    Private _padding As Integer
+    Private _simulationCount As Integer
     Private _marginLeft As Integer
     Private _marginRight As Integer
     Private _marginTop As Integer

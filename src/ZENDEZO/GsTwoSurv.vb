@@ -107,7 +107,7 @@ Private MissingValue As Double
 Private Order As Integer
 Private Index As Integer
 Private _lastRowIndex As Integer
-Private Rank As Integer
+Private SimulationCount As Integer
 Private Sequence As Integer
 Private Position As Integer
 Private Length As Integer
