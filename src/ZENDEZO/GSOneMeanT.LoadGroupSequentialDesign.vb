@@ -85,7 +85,7 @@ Partial Public NotInheritable Class GSOneMeanT
         ShowStageLines = CInt(Panels(322).V(0))
         ShowUpperBounds = CInt(Panels(172).V(0))
         ShowLowerBounds = CInt(Panels(171).V(0))
-        ShowFutilityBounds = CInt(Panels(173).V(0))
+        SimulationFlag = CInt(Panels(173).V(0))
         ShowSampleSizes = CInt(Panels(174).V(0))
         ShowSpendingValues = CInt(Panels(175).V(0))
         ShowTestStatistics = CInt(Panels(176).V(0))
@@ -1157,7 +1157,7 @@ Partial Public NotInheritable Class GSOneMeanT
 
 
         ' adjust boundaries for incremental futility
-        If ShowFutilityBounds <> 0 Then
+        If SimulationFlag <> 0 Then
             ' Futility bounds are adjusted only when they are displayed and the output mode is 0.
             If _outputMode = 0 Then
                 Call AdjustFutilityBounds()

@@ -268,7 +268,7 @@ Namespace ZENDEZO
 
 		Private ShowUpperBounds As Integer
 
-		Private ShowFutilityBounds As Integer
+		Private SimulationFlag As Integer
 
 		Private ShowSampleSizes As Integer
 

@@ -83,7 +83,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
 		EnableOption1 = CInt(PanelObjects(322).V(0))
 		EnableOption3 = CInt(PanelObjects(172).V(0))
 		EnableOption2 = CInt(PanelObjects(171).V(0))
-		EnableOption4 = CInt(PanelObjects(173).V(0))
+		SimulationFlag = CInt(PanelObjects(173).V(0))
 		EnableOption5 = CInt(PanelObjects(174).V(0))
 		EnableOption6 = CInt(PanelObjects(175).V(0))
 		EnableOption7 = CInt(PanelObjects(176).V(0))
@@ -949,8 +949,8 @@ NextNormApprox3:
 			End Select
 			ComputeBoundaries()
 			ApplyFinalStageCount()
-			' The simulation runs only when option 4 is on and OutputMode is 0.
-			If EnableOption4 <> 0 Then
+			' The simulation runs only when the simulation flag is on and OutputMode is 0.
+			If SimulationFlag <> 0 Then
 				If OutputMode = 0 Then
 					RunSimulation()
 				End If

@@ -144,7 +144,7 @@ Partial Public NotInheritable Class GSOneMeanTNI
     Private EnableOption1 As Integer
     Private EnableOption2 As Integer
     Private EnableOption3 As Integer
-    Private EnableOption4 As Integer
+    Private SimulationFlag As Integer
     Private EnableOption5 As Integer
     Private EnableOption6 As Integer
     Private EnableOption7 As Integer

@@ -81,7 +81,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 		_showSampleSize = CInt(PanelObjects(172).V(0))
 		_showPower = CInt(PanelObjects(171).V(0))
 
-		_showSpending = CInt(PanelObjects(173).V(0))
+		_simulationFlag = CInt(PanelObjects(173).V(0))
 		_showFutility = CInt(PanelObjects(174).V(0))
 
 		_showConfidence = CInt(PanelObjects(175).V(0))
@@ -1075,7 +1075,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 			SetNumStagesFinal()
 
 			' The spending function is drawn only in _outputMode 0.
-			If _showSpending <> 0 Then
+			If _simulationFlag <> 0 Then
 				If _outputMode = 0 Then
 					ShowSpendingFunction()
 				End If

@@ -150,7 +150,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 	Private _showBoundary As Integer
 	Private _showPower As Integer
 	Private _showSampleSize As Integer
-	Private _showSpending As Integer
+	Private _simulationFlag As Integer
 	Private _showFutility As Integer
 	Private _showConfidence As Integer
 	Private _showEstimate As Integer

@@ -74,7 +74,7 @@ Partial Public NotInheritable Class GSOneMeanZ
         plotOption = CInt(_panelObjects(146).V(0))
         _hasOptionOne = CInt(_panelObjects(171).V(0))
         _hasOptionTwo = CInt(_panelObjects(172).V(0))
-        _hasOptionThree = CInt(_panelObjects(173).V(0))
+        _simulationFlag = CInt(_panelObjects(173).V(0))
         _hasOptionFour = CInt(_panelObjects(174).V(0))
         _hasOptionFive = CInt(_panelObjects(175).V(0))
         _hasOptionSix = CInt(_panelObjects(176).V(0))
@@ -971,10 +971,10 @@ Partial Public NotInheritable Class GSOneMeanZ
         End Select
 
         ' The tables are finalized before the final stage count is applied. Extra output appears
-        ' only when option three is set and _printMode is 0.
+        ' only when the simulation flag is set and _printMode is 0.
         FinalizeTables()
         ApplyFinalStageCount()
-        If _hasOptionThree <> 0 Then
+        If _simulationFlag <> 0 Then
             If _printMode = 0 Then
                 ShowExtraOutput()
             End If

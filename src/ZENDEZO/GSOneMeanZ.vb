@@ -132,7 +132,7 @@ Partial Public NotInheritable Class GSOneMeanZ
    Private PrintCopies As Integer
    Private _hasOptionOne As Integer
    Private _hasOptionTwo As Integer
-   Private _hasOptionThree As Integer
+   Private _simulationFlag As Integer
    Private _hasOptionFour As Integer
    Private _hasOptionFive As Integer
    Private _hasOptionSix As Integer

@@ -73,7 +73,7 @@ Partial Public NotInheritable Class GSOneMeanZNI
 
         _showSummaryRows = CInt(_panelObjects(171).V(0))
         _showStageRows = CInt(_panelObjects(172).V(0))
-        _showBoundaryRows = CInt(_panelObjects(173).V(0))
+        _simulationFlag = CInt(_panelObjects(173).V(0))
         _showSpendingRows = CInt(_panelObjects(174).V(0))
         _showPowerRows = CInt(_panelObjects(175).V(0))
         _showSampleSizeRows = CInt(_panelObjects(176).V(0))
@@ -1343,7 +1343,7 @@ Partial Public NotInheritable Class GSOneMeanZNI
 
             ' A nonzero SkipSummary also skips overlap fixing, besides keeping the design-3 lower
             ' bounds unnegated.
-            If _showBoundaryRows <> 0 Then
+            If _simulationFlag <> 0 Then
                 If SkipSummary = 0 Then
                     FixOverlapping()
                 End If

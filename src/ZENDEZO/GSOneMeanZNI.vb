@@ -143,7 +143,7 @@ Partial Public NotInheritable Class GSOneMeanZNI
     Private MaxValue As Integer
     Private _showSummaryRows As Integer
     Private _showStageRows As Integer
-    Private _showBoundaryRows As Integer
+    Private _simulationFlag As Integer
     Private _showSpendingRows As Integer
     Private _showPowerRows As Integer
     Private _showSampleSizeRows As Integer

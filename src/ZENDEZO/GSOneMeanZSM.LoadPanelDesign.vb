@@ -86,7 +86,7 @@ Namespace ZENDEZO
             designChoice = CInt(_panelItems(146).V(0))
             _enableFirstStage = CInt(_panelItems(171).V(0))
             _enableSecondStage = CInt(_panelItems(172).V(0))
-            _enableThirdStage = CInt(_panelItems(173).V(0))
+            _simulationFlag = CInt(_panelItems(173).V(0))
             _enableFourthStage = CInt(_panelItems(174).V(0))
             _enableFifthStage = CInt(_panelItems(175).V(0))
             _enableSixthStage = CInt(_panelItems(176).V(0))
@@ -1006,11 +1006,11 @@ Namespace ZENDEZO
             End Select
 
             ' Power is computed only after every bound and nominal level is in Looks, and
-            ' ResetFinalStages follows it. Stage details are written only when the third-stage
+            ' ResetFinalStages follows it. Stage details are written only when the simulation
             ' flag is set and ReportMode is 0.
             ComputePower()
             ResetFinalStages()
-            If _enableThirdStage <> 0 Then
+            If _simulationFlag <> 0 Then
                 If ReportMode = 0 Then
                     WriteStageDetails()
                 End If

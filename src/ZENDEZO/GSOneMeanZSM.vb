@@ -134,7 +134,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
     Private TitleFontSize As Integer
     Private _enableFirstStage As Integer
     Private _enableSecondStage As Integer
-    Private _enableThirdStage As Integer
+    Private _simulationFlag As Integer
     Private _enableFourthStage As Integer
     Private _enableFifthStage As Integer
     Private _enableSixthStage As Integer

@@ -94,7 +94,7 @@ Namespace ZENDEZO
             reportOption = CInt(PanelObjects(146).V(0))
             _hasFlagA = CInt(PanelObjects(171).V(0))
             _hasFlagB = CInt(PanelObjects(172).V(0))
-            _hasFlagC = CInt(PanelObjects(173).V(0))
+            _simulationFlag = CInt(PanelObjects(173).V(0))
             _hasFlagD = CInt(PanelObjects(174).V(0))
             _hasFlagE = CInt(PanelObjects(175).V(0))
             _hasFlagF = CInt(PanelObjects(176).V(0))
@@ -991,8 +991,8 @@ Namespace ZENDEZO
             ' rendered.
             Call FinishBoundaries()
             Call SetFinalStageCount()
-            ' OBTSearchOver runs only when flag C is set and Mode is 0.
-            If _hasFlagC <> 0 Then
+            ' OBTSearchOver runs only when the simulation flag is set and Mode is 0.
+            If _simulationFlag <> 0 Then
                 If Mode = 0 Then
                     Call OBTSearchOver()
                 End If

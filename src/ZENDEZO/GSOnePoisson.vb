@@ -220,7 +220,7 @@ Partial Public NotInheritable Class GSOnePoisson
     ''' to 0 or 1.
     ''' </summary>
     Private _hasFlagB As Integer                 'A label that is editable by the user and can be pasted to a frame
-    Private _hasFlagC As Integer                 'An animation
+    Private _simulationFlag As Integer
     Private _hasFlagD As Integer                 'A data table or selection from a untable (used in CaseReport) for random samples of data
     Private _hasFlagE As Integer                 'A summary statistics table output from univariate in form of a Section of scalars
     Private _hasFlagF As Integer

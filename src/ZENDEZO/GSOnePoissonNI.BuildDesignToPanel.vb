@@ -109,7 +109,7 @@ Partial Public NotInheritable Class GSOnePoissonNI
 		tt = _panelObjects(146).V(0)
 		_emitStartFlag = _panelObjects(171).V(0)
 		TextCount = _panelObjects(172).V(0)
-		_emitBoundaryB = _panelObjects(173).V(0)
+		_simulationFlag = _panelObjects(173).V(0)
 		_emitBoundaryC = _panelObjects(174).V(0)
 		_emitBoundaryD = _panelObjects(175).V(0)
 		_emitBoundaryE = _panelObjects(176).V(0)
@@ -1089,10 +1089,10 @@ Partial Public NotInheritable Class GSOnePoissonNI
 		End Select
 
 		' Power curves and final stages are computed before the report is built. The bias
-		' correction runs only when output B is on and DetailLevel is 0.
+		' correction runs only when the simulation flag is on and DetailLevel is 0.
 		ComputePowerCurves()
 		SetFinalStages()
-		If _emitBoundaryB <> 0 Then
+		If _simulationFlag <> 0 Then
 			If DetailLevel = 0 Then
 				Call BiascorrectbdinuBH()
 			End If

@@ -143,7 +143,7 @@ Partial Public NotInheritable Class GSOnePoissonNI
    Private _emitBoundaryE As Integer
    Private _emitBoundaryD As Integer
    Private _emitBoundaryC As Integer
-   Private _emitBoundaryB As Integer
+   Private _simulationFlag As Integer
    Private TextCount As Integer
    Private _emitStartFlag As Integer
    Private RowIndex As Integer

@@ -85,7 +85,7 @@ Partial Public NotInheritable Class GSOnePoissonSM
         fixedStages = CInt(_panelObjects(146).V(0))
         _showFirstBreakMarker = CInt(_panelObjects(171).V(0))
         _showSecondBreakMarker = CInt(_panelObjects(172).V(0))
-        _showThirdMarker = CInt(_panelObjects(173).V(0))
+        _simulationFlag = CInt(_panelObjects(173).V(0))
         _showFourthMarker = CInt(_panelObjects(174).V(0))
         _showFifthMarker = CInt(_panelObjects(175).V(0))
         _showSixthMarker = CInt(_panelObjects(176).V(0))
@@ -1101,13 +1101,13 @@ Partial Public NotInheritable Class GSOnePoissonSM
             End Select
 
             ' Critical powers and final stages run only after every design case has filled the
-            ' bounds and levels. The conditional table needs both _showThirdMarker set and
+            ' bounds and levels. The conditional table needs both _simulationFlag set and
             ' _exportMode 0.
             ComputeCriticalPowers()
 
             SetFinalStages()
 
-            If _showThirdMarker <> 0 Then
+            If _simulationFlag <> 0 Then
                 If _exportMode = 0 Then
                     ComputeConditionalTable()
                 End If

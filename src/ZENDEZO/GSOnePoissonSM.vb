@@ -154,7 +154,7 @@ Namespace ZENDEZO
         ''' </summary>
         Dim _showFirstBreakMarker As Integer
         Dim _showSecondBreakMarker As Integer
-        Dim _showThirdMarker As Integer
+        Dim _simulationFlag As Integer
         Dim _showFourthMarker As Integer
         Dim _showFifthMarker As Integer
         Dim _showSixthMarker As Integer

@@ -76,7 +76,7 @@ Partial Public NotInheritable Class GSOneProp
 		ConfLevel = _panelObjects(146).V(0)
 		_includeSummary = _panelObjects(171).V(0)
 		_includeDetail = _panelObjects(172).V(0)
-		_includeAppendix = _panelObjects(173).V(0)
+		_simulationFlag = _panelObjects(173).V(0)
 		_includeIndex = _panelObjects(174).V(0)
 		_includeGlossary = _panelObjects(175).V(0)
 		_includeNotes = _panelObjects(176).V(0)
@@ -984,8 +984,8 @@ Partial Public NotInheritable Class GSOneProp
 			ConvertEffBndToStage()
 			SetFinalStageCounts()
 
-			' The extra information step runs only when the appendix is requested and _mode is 0.
-			If _includeAppendix <> 0 Then
+			' The extra information step runs only when the simulation flag is set and _mode is 0.
+			If _simulationFlag <> 0 Then
 				If _mode = 0 Then
 					CalculateInf()
 				End If

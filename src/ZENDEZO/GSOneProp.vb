@@ -164,7 +164,7 @@ Partial Public NotInheritable Class GSOneProp
     ''' </summary>
     Private _includeSummary As Integer
     Private _includeDetail As Integer
-    Private _includeAppendix As Integer
+    Private _simulationFlag As Integer
     Private _includeIndex As Integer
     Private _includeGlossary As Integer
     Private _includeNotes As Integer

@@ -100,7 +100,7 @@ Namespace ZENDEZO
 
 			ShowBreakPlot = _panelObjects(171).V(0) 'SUBJECT VARIATION
 			ShowSectionA = _panelObjects(172).V(0) 'Time variation
-			ShowSectionB = _panelObjects(173).V(0) ' SUBJECT* Treatment Interaction 
+			SimulationFlag = _panelObjects(173).V(0) ' SUBJECT* Treatment Interaction 
 			ShowSectionC = _panelObjects(174).V(0) ' SUBJECT * time INTERACTION
 			ShowSectionD = _panelObjects(175).V(0) 'Residual Variation
 			ShowSectionE = _panelObjects(176).V(0) 'subject-specific gamma factors
@@ -1157,7 +1157,7 @@ Namespace ZENDEZO
 
 
 			' Section B is built only for non-compact output.
-			If ShowSectionB <> 0 Then
+			If SimulationFlag <> 0 Then
 				If _compactOutput = 0 Then
 					BuildSectionBReport()
 				End If

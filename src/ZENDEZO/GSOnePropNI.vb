@@ -148,7 +148,7 @@ Partial Public NotInheritable Class GSOnePropNI
 	Private Angle As Integer
 	Private ShowBreakPlot As Integer
 	Private ShowSectionA As Integer
-	Private ShowSectionB As Integer
+	Private SimulationFlag As Integer
 	Private ShowSectionC As Integer
 	Private ShowSectionD As Integer
 	Private ShowSectionE As Integer

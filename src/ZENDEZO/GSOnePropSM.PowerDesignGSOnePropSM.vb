@@ -84,7 +84,7 @@ Partial Public NotInheritable Class GSOnePropSM
 
         _showStageLabels = _panelObjects(171).V(0)
         _showBoundaries = _panelObjects(172).V(0)
-        _showSpending = _panelObjects(173).V(0)
+        _simulationFlag = _panelObjects(173).V(0)
         _showPower = _panelObjects(174).V(0)
         _showSampleSize = _panelObjects(175).V(0)
         _showRejection = _panelObjects(176).V(0)
@@ -992,7 +992,7 @@ Partial Public NotInheritable Class GSOnePropSM
         SetFinalStages()
         ' The spending report is written only when display mode is 0, the same mode in which harm
         ' bounds are negated.
-        If _showSpending <> 0 Then
+        If _simulationFlag <> 0 Then
             If _displayMode = 0 Then
                 WriteSpendingReport()
             End If

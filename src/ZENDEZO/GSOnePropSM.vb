@@ -170,7 +170,7 @@ Private Width As Integer
 Private _showHeader As Integer
 Private _showStageLabels As Integer
 Private _showBoundaries As Integer
-Private _showSpending As Integer
+Private _simulationFlag As Integer
 Private _showPower As Integer
 Private _showSampleSize As Integer
 Private _showRejection As Integer

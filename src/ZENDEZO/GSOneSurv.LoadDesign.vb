@@ -108,7 +108,7 @@ Partial Public NotInheritable Class GSOneSurv
         ReportOption = PanelObjects(146).V(0)
         IncludeStageSummary = PanelObjects(171).V(0)
         IncludeProfile = PanelObjects(172).V(0)
-        IncludeTrend = PanelObjects(173).V(0)
+        SimulationFlag = PanelObjects(173).V(0)
         IncludeBoundary = PanelObjects(174).V(0)
         IncludeFutility = PanelObjects(175).V(0)
         IncludeSpending = PanelObjects(176).V(0)
@@ -1121,7 +1121,7 @@ Partial Public NotInheritable Class GSOneSurv
         SetFinalStages()
 
         ' The trend is computed only when requested and details are not hidden.
-        If IncludeTrend <> 0 Then
+        If SimulationFlag <> 0 Then
             If HideDetails = 0 Then
                 ComputeTrend()
             End If

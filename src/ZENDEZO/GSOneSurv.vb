@@ -159,7 +159,7 @@ Partial Public NotInheritable Class GSOneSurv
     Private IncludeSummary As Integer
     Private IncludeStageSummary As Integer
     Private IncludeProfile As Integer
-    Private IncludeTrend As Integer
+    Private SimulationFlag As Integer
     Private IncludeBoundary As Integer
     Private IncludeFutility As Integer
     Private IncludeSpending As Integer

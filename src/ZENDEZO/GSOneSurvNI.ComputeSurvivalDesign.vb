@@ -69,7 +69,7 @@ Partial Public NotInheritable Class GSOneSurvNI
         MDesign1 = SpecialFunctions.ToDouble2(_panelObjects(140).V(0)) : MDesign2 = SpecialFunctions.ToDouble2(_panelObjects(141).V(0)) : _meanDifference = SpecialFunctions.ToDouble2(_panelObjects(149).V(0))
         _upperLimit = SpecialFunctions.ToDouble2(_panelObjects(142).V(0)) : _nameText = ListSamples.FormatNumberValue(_upperLimit, StringTable.ReadString(119942))
         K0 = _panelObjects(146).V(0) : HasSummaryTable = _panelObjects(171).V(0) : HasBoundaryTable = _panelObjects(172).V(0)
-        HasPowerTable = _panelObjects(173).V(0) : HasFutilityTable = _panelObjects(174).V(0) : HasEfficacyPlot = _panelObjects(175).V(0)
+        SimulationFlag = _panelObjects(173).V(0) : HasFutilityTable = _panelObjects(174).V(0) : HasEfficacyPlot = _panelObjects(175).V(0)
         HasSampleTable = _panelObjects(176).V(0) : HasConditionalTable = _panelObjects(177).V(0)
         ' These two tables are read only when one of the delta choices (panels 17, 18, 19) is on.
         ' Otherwise they keep whatever value they held before.
@@ -804,7 +804,7 @@ Partial Public NotInheritable Class GSOneSurvNI
         ' Compute operating characteristics
         Call ComputeBoundaryPowers() : Call SetFinalStages()
         ' The power table is built only when _stageFlag is 0, even if it was requested.
-        If HasPowerTable <> 0 Then
+        If SimulationFlag <> 0 Then
             If _stageFlag = 0 Then Call BuildPowerTable()
         End If
 

@@ -166,7 +166,7 @@ Partial Public NotInheritable Class GSOneSurvNI
 	''' </summary>
 	Private HasSummaryTable As Integer
 	Private HasBoundaryTable As Integer
-	Private HasPowerTable As Integer
+	Private SimulationFlag As Integer
 	Private HasFutilityTable As Integer
 	Private HasEfficacyPlot As Integer
 	Private HasSampleTable As Integer

@@ -105,7 +105,7 @@ Partial Public NotInheritable Class GSOneSurvSM
             studyDur = CInt(_panelObjects(146).V(0))
             _enableBoundaryPlot = CInt(_panelObjects(171).V(0))
             _enableSpendingPlot = CInt(_panelObjects(172).V(0))
-            _enableFutilityPlot = CInt(_panelObjects(173).V(0))
+            _simulationFlag = CInt(_panelObjects(173).V(0))
             _enableEfficacyPlot = CInt(_panelObjects(174).V(0))
             _enableAlphaPlot = CInt(_panelObjects(175).V(0))
             _enableBetaPlot = CInt(_panelObjects(176).V(0))
@@ -1190,11 +1190,11 @@ Partial Public NotInheritable Class GSOneSurvSM
             End Select
 
             ' These run only after every bound array above is filled. Futility bounds are computed
-            ' only when the futility plot is on and ReportMode is 0.
+            ' only when the simulation flag is on and ReportMode is 0.
             ComputePowerBounds()
             SetFinalStageCounts()
 
-            If _enableFutilityPlot <> 0 Then
+            If _simulationFlag <> 0 Then
                 If ReportMode = 0 Then
                     ComputeFutilityBounds()
                 End If

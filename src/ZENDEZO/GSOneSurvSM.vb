@@ -237,7 +237,7 @@ Partial Public NotInheritable Class GSOneSurvSM
         ''' </summary>
         Private _enableBoundaryPlot As Integer
         Private _enableSpendingPlot As Integer
-        Private _enableFutilityPlot As Integer
+        Private _simulationFlag As Integer
         Private _enableEfficacyPlot As Integer
         Private _enableAlphaPlot As Integer
         Private _enableBetaPlot As Integer

@@ -79,7 +79,7 @@ Partial Public NotInheritable Class GSTwoMeans
         'Report sections
         _printPrimaryRuler = CInt(_panelObjects(171).V(0))
         _printSecondaryRuler = CInt(_panelObjects(172).V(0))
-        _printTertiaryRuler = CInt(_panelObjects(173).V(0))
+        _simulationFlag = CInt(_panelObjects(173).V(0))
         _printStageLabels = CInt(_panelObjects(174).V(0))
         _printStageTotals = CInt(_panelObjects(175).V(0))
         _printPlotCounts = CInt(_panelObjects(176).V(0))
@@ -983,9 +983,9 @@ Partial Public NotInheritable Class GSTwoMeans
 
         SetFinalStages()
 
-        ' Repeated analyses are dropped only when the tertiary ruler is printed and OutputMode is
+        ' Repeated analyses are dropped only when the simulation flag is set and OutputMode is
         ' 0.
-        If _printTertiaryRuler <> 0 Then
+        If _simulationFlag <> 0 Then
             If OutputMode = 0 Then
                 DropRepeatAnalysesForLine()
             End If

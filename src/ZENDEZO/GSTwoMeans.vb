@@ -129,7 +129,7 @@ Partial Public NotInheritable Class GSTwoMeans
     Private IntSetting38 As Integer
     Private _printPrimaryRuler As Integer
     Private _printSecondaryRuler As Integer
-    Private _printTertiaryRuler As Integer
+    Private _simulationFlag As Integer
     Private _printStageLabels As Integer
     Private _printStageTotals As Integer
     Private _printPlotCounts As Integer

@@ -84,7 +84,7 @@ Namespace ZENDEZO
             _includeStageNotes = _panelObjects(171).V(0)
             _includeWarnings = _panelObjects(172).V(0)
 
-            _includeAlerts = _panelObjects(173).V(0)
+            _simulationFlag = _panelObjects(173).V(0)
             _includeSummary = _panelObjects(174).V(0)
             _includeTrends = _panelObjects(175).V(0)
             _includeForest = _panelObjects(176).V(0)
@@ -1257,8 +1257,8 @@ Namespace ZENDEZO
 
             Call SetFinalStages()
 
-            ' AdjustBounds runs only when alerts are on and the report mode is 0.
-            If _includeAlerts <> 0 Then
+            ' AdjustBounds runs only when the simulation flag is on and the report mode is 0.
+            If _simulationFlag <> 0 Then
                 If _reportMode = 0 Then
                     Call AdjustBounds()
                 End If

@@ -126,7 +126,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
     ''' These switches are Integer, not Boolean, and start at 0; in a Boolean test any nonzero value
     ''' counts as True.
     ''' </summary>
-    Private _repeatCount As Integer, _includeDetails As Integer, _includeStageNotes As Integer, _includeWarnings As Integer, _includeAlerts As Integer
+    Private _repeatCount As Integer, _includeDetails As Integer, _includeStageNotes As Integer, _includeWarnings As Integer, _simulationFlag As Integer
     Private _includeSummary As Integer, _includeTrends As Integer, _includeForest As Integer
     Private _includeSurvival As Integer, _includeBoxPlots As Integer, _includeRiskTable As Integer
     Private _workerCount As Integer, _showTitlePage As Integer, _showDemographics As Integer

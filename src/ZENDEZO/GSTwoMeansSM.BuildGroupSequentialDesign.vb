@@ -86,7 +86,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
 
         _enableSectionOne = _panelObjects(171).V(0)
         _enableSectionTwo = _panelObjects(172).V(0)
-        _enableSectionThree = _panelObjects(173).V(0)
+        _simulationFlag = _panelObjects(173).V(0)
         _enableSectionFour = _panelObjects(174).V(0)
         _enableSectionFive = _panelObjects(175).V(0)
         _enableSectionSix = _panelObjects(176).V(0)
@@ -1027,7 +1027,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
         ComputeCrossingPowers()
         ApplyFinalStages()
         ' Section three is computed only when ReportMode is 0, even if it is enabled.
-        If _enableSectionThree <> 0 Then
+        If _simulationFlag <> 0 Then
             If ReportMode = 0 Then
                 ComputeSectionThree()
             End If

@@ -141,7 +141,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
     Private _dataRow As Integer
     Private _enableSectionOne As Integer
     Private _enableSectionTwo As Integer
-    Private _enableSectionThree As Integer
+    Private _simulationFlag As Integer
     Private _enableSectionFour As Integer
     Private _enableSectionFive As Integer
     Private _enableSectionSix As Integer

@@ -83,7 +83,7 @@ Partial Public NotInheritable Class GSTwoMeansT
         HasBreakOutput = CInt(_panelObjects(322).V(0))
         HasPlotOutput = CInt(_panelObjects(172).V(0))
         HasSummaryOutput = CInt(_panelObjects(171).V(0))
-        HasRangeOutput = CInt(_panelObjects(173).V(0))
+        SimulationFlag = CInt(_panelObjects(173).V(0))
         HasTrendOutput = CInt(_panelObjects(174).V(0))
         HasBoundaryOutput = CInt(_panelObjects(175).V(0))
         HasPowerOutput = CInt(_panelObjects(176).V(0))
@@ -1060,7 +1060,7 @@ Partial Public NotInheritable Class GSTwoMeansT
         SetFinalStages()
 
         ' Range output is built only in report mode 0.
-        If HasRangeOutput <> 0 Then
+        If SimulationFlag <> 0 Then
             If _reportMode = 0 Then
                 BuildRangeOutput()
             End If

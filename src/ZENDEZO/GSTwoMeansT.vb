@@ -137,7 +137,7 @@ Partial Public NotInheritable Class GSTwoMeansT
     Private HasBreakOutput As Integer
     Private HasSummaryOutput As Integer
     Private HasPlotOutput As Integer
-    Private HasRangeOutput As Integer
+    Private SimulationFlag As Integer
     Private HasTrendOutput As Integer
     Private HasBoundaryOutput As Integer
     Private HasPowerOutput As Integer

@@ -76,7 +76,7 @@ Namespace ZENDEZO
 			_hasBreakSection = CInt(_panelObjects(322).V(0))
 			_hasFutilityRow = CInt(_panelObjects(172).V(0))
 			_hasSpendingRow = CInt(_panelObjects(171).V(0))
-			_hasAlphaRow = CInt(_panelObjects(173).V(0))
+			_simulationFlag = CInt(_panelObjects(173).V(0))
 			_hasPowerRow = CInt(_panelObjects(174).V(0))
 			_hasBoundaryRow = CInt(_panelObjects(175).V(0))
 			_hasSampleRow = CInt(_panelObjects(176).V(0))
@@ -1011,7 +1011,7 @@ Namespace ZENDEZO
 				SetFinalStageCount()
 
 				' The alpha-spending section is written only in output mode 0.
-				If _hasAlphaRow <> 0 Then
+				If _simulationFlag <> 0 Then
 					If _outputMode = 0 Then
 						ReportAlphaSpending()
 					End If

@@ -134,7 +134,7 @@ Partial Public NotInheritable Class GSTwoMeansTNI
     Dim _hasBreakSection As Integer
     Dim _hasSpendingRow As Integer
     Dim _hasFutilityRow As Integer
-    Dim _hasAlphaRow As Integer
+    Dim _simulationFlag As Integer
     Dim _hasPowerRow As Integer
     Dim _hasBoundaryRow As Integer
     Dim _hasSampleRow As Integer

@@ -76,7 +76,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
       _emitBreakDetail = CInt(PanelObjects(322).V(0))
       _emitPlotRange = CInt(PanelObjects(172).V(0))
       _emitTrendLine = CInt(PanelObjects(171).V(0))
-      _emitBoundaryLine = CInt(PanelObjects(173).V(0))
+      _simulationFlag = CInt(PanelObjects(173).V(0))
       _emitSpendingCurve = CInt(PanelObjects(174).V(0))
       _emitPowerCurve = CInt(PanelObjects(175).V(0))
       _emitFutilityBand = CInt(PanelObjects(176).V(0))
@@ -950,8 +950,8 @@ Partial Public NotInheritable Class GSTwoMeansTSM
       End Select
       ComputeBoundaryPowers()
       SetFinalStages()
-      ' The power array is read only when the boundary line is requested and DetailLevel is 0.
-      If _emitBoundaryLine <> 0 Then
+      ' The power array is read only when the simulation flag is set and DetailLevel is 0.
+      If _simulationFlag <> 0 Then
          If DetailLevel = 0 Then ReadPowerArray()
       End If
       BuildReport(_looks(0).TestAlpha, CInt(_looks(0).TestAlpha))

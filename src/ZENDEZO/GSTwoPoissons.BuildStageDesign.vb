@@ -77,7 +77,7 @@ Partial Public NotInheritable Class GSTwoPoissons
         '    Plot variables
         _hasLowerBound = CInt(_panelObjects(171).V(0))
         _hasUpperBound = CInt(_panelObjects(172).V(0))
-        _hasMidBound = CInt(_panelObjects(173).V(0))
+        _simulationFlag = CInt(_panelObjects(173).V(0))
         _hasCrossing = CInt(_panelObjects(174).V(0))
         _hasFutilityStop = CInt(_panelObjects(175).V(0))
         _hasEfficacyStop = CInt(_panelObjects(176).V(0))
@@ -1269,9 +1269,9 @@ Partial Public NotInheritable Class GSTwoPoissons
 
         Call SetFinalStages()
 
-        ' The futility sample step runs only when the mid-bound plot is on and output is not
+        ' The futility sample step runs only when the simulation flag is on and output is not
         ' suppressed.
-        If _hasMidBound <> 0 Then
+        If _simulationFlag <> 0 Then
             If SuppressOutput = 0 Then
                 SampFutility()
             End If

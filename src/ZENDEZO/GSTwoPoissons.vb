@@ -148,7 +148,7 @@ Partial Public NotInheritable Class GSTwoPoissons
     Private Weight As Integer
     Private _hasLowerBound As Integer
     Private _hasUpperBound As Integer
-    Private _hasMidBound As Integer
+    Private _simulationFlag As Integer
     Private _hasCrossing As Integer
     Private _hasFutilityStop As Integer
     Private _hasEfficacyStop As Integer

@@ -105,7 +105,7 @@ Namespace ZENDEZO
 
             ShowHeader = PanelObjects(171).V(0)
             ShowLegend = PanelObjects(172).V(0)
-            ShowGrid = PanelObjects(173).V(0)
+            SimulationFlag = PanelObjects(173).V(0)
             ShowAxis = PanelObjects(174).V(0)
             ShowNotes = PanelObjects(175).V(0)
             ShowSummary = PanelObjects(176).V(0)
@@ -1088,8 +1088,8 @@ Namespace ZENDEZO
             ' first.
             ComputeCrossingPower()
             ResetFinalStages()
-            ' The chart is drawn only when the grid option is on and _outputMode is 0.
-            If ShowGrid <> 0 Then
+            ' The chart is drawn only when the simulation flag is on and _outputMode is 0.
+            If SimulationFlag <> 0 Then
                 If _outputMode = 0 Then
                     BuildBoundaryChart()
                 End If

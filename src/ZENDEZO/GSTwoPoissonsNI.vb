@@ -152,7 +152,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 	Private Degree As Integer
 	Private ShowHeader As Integer
 	Private ShowLegend As Integer
-	Private ShowGrid As Integer
+	Private SimulationFlag As Integer
 	Private ShowAxis As Integer
 	Private ShowNotes As Integer
 	Private ShowSummary As Integer

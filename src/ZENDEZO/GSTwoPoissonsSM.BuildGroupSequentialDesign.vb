@@ -98,7 +98,7 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
         NumMeanSamp = CInt(PanelObjects(146).V(0))
         _showIntro = CInt(PanelObjects(171).V(0))
         _showSummary = CInt(PanelObjects(172).V(0))
-        _showDetails = CInt(PanelObjects(173).V(0))
+        _simulationFlag = CInt(PanelObjects(173).V(0))
         _showTable = CInt(PanelObjects(174).V(0))
         _showChart = CInt(PanelObjects(175).V(0))
         _showNotes = CInt(PanelObjects(176).V(0))
@@ -1008,10 +1008,10 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
         End Select
 
         ' These steps run once all boundaries and nominal levels are in place. AdjZEminus runs
-        ' only when details are shown and StageMode is 0.
+        ' only when the simulation flag is set and StageMode is 0.
         ComputeCriticalPowers()
         SetFinalStages()
-        If _showDetails <> 0 Then
+        If _simulationFlag <> 0 Then
             If StageMode = 0 Then
                 AdjZEminus()
             End If

@@ -161,7 +161,7 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
     Private _dropoutCount As Integer
     Private _showIntro As Integer
     Private _showSummary As Integer
-    Private _showDetails As Integer
+    Private _simulationFlag As Integer
     Private _showTable As Integer
     Private _showChart As Integer
     Private _showNotes As Integer

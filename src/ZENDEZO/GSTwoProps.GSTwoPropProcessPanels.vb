@@ -97,7 +97,7 @@ Namespace ZENDEZO
             Choice = _panelObjects(146).V(0)
             _showOverview = _panelObjects(171).V(0)
             _showSummary = _panelObjects(172).V(0)
-            _showDetail = _panelObjects(173).V(0)
+            _simulationFlag = _panelObjects(173).V(0)
             _showAppendix = _panelObjects(174).V(0)
             _showCharts = _panelObjects(175).V(0)
             _showTables = _panelObjects(176).V(0)
@@ -1086,11 +1086,11 @@ Namespace ZENDEZO
 
             End Select
 
-            ' PowerCal must run before ResetFinalStages. Powerstage runs only when details are
-            ' shown and _suppressDetails is 0.
+            ' PowerCal must run before ResetFinalStages. Powerstage runs only when the simulation flag is
+            ' set and _suppressDetails is 0.
             Call PowerCal()
             Call ResetFinalStages()
-            If _showDetail <> 0 Then
+            If _simulationFlag <> 0 Then
                 If _suppressDetails = 0 Then
                     Call Powerstage()
                 End If

@@ -134,7 +134,7 @@ Partial Public NotInheritable Class GSTwoProps
         Private _widthIndex As Integer
         Private _showOverview As Integer
         Private _showSummary As Integer
-        Private _showDetail As Integer
+        Private _simulationFlag As Integer
         Private _showAppendix As Integer
         Private _showCharts As Integer
         Private _showTables As Integer

@@ -77,7 +77,7 @@ Namespace ZENDEZO
             sampleOption = _panelObjects(146).V(0)
             _withOpeningPage = _panelObjects(171).V(0)
             _withBreakNotes = _panelObjects(172).V(0)
-            _withSummaryTable = _panelObjects(173).V(0)
+            _simulationFlag = _panelObjects(173).V(0)
             _withAppendix = _panelObjects(174).V(0)
             _withFigures = _panelObjects(175).V(0)
             _withTables = _panelObjects(176).V(0)
@@ -1098,7 +1098,7 @@ Namespace ZENDEZO
             SetFinalStages()
 
             ' The summary table is built only in display mode 0.
-            If _withSummaryTable <> 0 Then
+            If _simulationFlag <> 0 Then
                 If _displayMode = 0 Then
                     BuildSummaryTable()
                 End If

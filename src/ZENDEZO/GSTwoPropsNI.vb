@@ -145,7 +145,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
     Dim Passes As Integer
     Dim _withOpeningPage As Integer
     Dim _withBreakNotes As Integer
-    Dim _withSummaryTable As Integer
+    Dim _simulationFlag As Integer
     Dim _withAppendix As Integer
     Dim _withFigures As Integer
     Dim _withTables As Integer

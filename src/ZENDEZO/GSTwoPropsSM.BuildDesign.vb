@@ -87,7 +87,7 @@ Namespace ZENDEZO
             sampleCount = CInt(_panelObjects(146).V(0))
             _includeHeader = CInt(_panelObjects(171).V(0))
             _includeSummary = CInt(_panelObjects(172).V(0))
-            _includeDetail = CInt(_panelObjects(173).V(0))
+            _simulationFlag = CInt(_panelObjects(173).V(0))
             _includeCurves = CInt(_panelObjects(174).V(0))
             _includeTables = CInt(_panelObjects(175).V(0))
             _includeNotes = CInt(_panelObjects(176).V(0))
@@ -1065,8 +1065,8 @@ Namespace ZENDEZO
             ComputePowerCurves()
             SetFinalStageCount()
 
-            ' Beta boundaries are leveled only when detail output is on and OutputMode is 0.
-            If _includeDetail <> 0 Then
+            ' Beta boundaries are leveled only when the simulation flag is on and OutputMode is 0.
+            If _simulationFlag <> 0 Then
                 If OutputMode = 0 Then LevelBetaBoundaries()
             End If
 

@@ -153,7 +153,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
     Private OffsetY As Integer
     Private _includeHeader As Integer
     Private _includeSummary As Integer
-    Private _includeDetail As Integer
+    Private _simulationFlag As Integer
     Private _includeCurves As Integer
     Private _includeTables As Integer
     Private _includeNotes As Integer

@@ -152,7 +152,7 @@ Partial Public NotInheritable Class GSTwoSurv
 
         ShowBoundaries = CInt(PanelObjects(171).V(0))
         ShowFutility = CInt(PanelObjects(172).V(0))
-        ShowEffectSize = CInt(PanelObjects(173).V(0))
+        SimulationFlag = CInt(PanelObjects(173).V(0))
         ShowSampleSize = CInt(PanelObjects(174).V(0))
         ShowPower = CInt(PanelObjects(175).V(0))
         ShowAlpha = CInt(PanelObjects(176).V(0))
@@ -1205,8 +1205,8 @@ Partial Public NotInheritable Class GSTwoSurv
         FinishBoundaries()
         SetFinalStageCounts()
 
-        ' Effect sizes are computed only when shown and when _hideDetails is 0.
-        If ShowEffectSize <> 0 Then
+        ' Effect sizes are computed only when the simulation flag is set and when _hideDetails is 0.
+        If SimulationFlag <> 0 Then
             If _hideDetails = 0 Then
                 ComputeEffectSizes()
             End If

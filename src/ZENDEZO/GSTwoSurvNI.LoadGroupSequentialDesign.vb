@@ -112,7 +112,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
 
         _printSummaryFlag = _panelObjects(171).V(0)
         _printTotalsFlag = _panelObjects(172).V(0)
-        _printPowerFlag = _panelObjects(173).V(0)
+        _simulationFlag = _panelObjects(173).V(0)
         _printRatioFlag = _panelObjects(174).V(0)
         _printLimitFlag = _panelObjects(175).V(0)
         _printBoundFlag = _panelObjects(176).V(0)
@@ -1163,10 +1163,10 @@ Partial Public NotInheritable Class GSTwoSurvNI
         End Select
 
         ' Power bounds and final stages are computed before the report. The power table runs only
-        ' when it is printed and SuppressDetails is 0.
+        ' when the simulation flag is set and SuppressDetails is 0.
         ComputePowerBounds()
         SetFinalStages()
-        If _printPowerFlag <> 0 Then
+        If _simulationFlag <> 0 Then
             If SuppressDetails = 0 Then
                 ComputePowerTable()
             End If

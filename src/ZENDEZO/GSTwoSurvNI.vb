@@ -166,7 +166,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
     Private _markerSize As Integer
     Private _printSummaryFlag As Integer
     Private _printTotalsFlag As Integer
-    Private _printPowerFlag As Integer
+    Private _simulationFlag As Integer
     Private _printRatioFlag As Integer
     Private _printLimitFlag As Integer
     Private _printBoundFlag As Integer

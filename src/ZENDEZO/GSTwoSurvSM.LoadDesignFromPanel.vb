@@ -118,7 +118,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
 
       _hasFirstPanel = _panelObjects(171).V(0)
       _hasSecondPanel = _panelObjects(172).V(0)
-      _hasThirdPanel = _panelObjects(173).V(0)
+      _simulationFlag = _panelObjects(173).V(0)
       _hasFourthPanel = _panelObjects(174).V(0)
       _hasFifthPanel = _panelObjects(175).V(0)
       _hasSixthPanel = _panelObjects(176).V(0)
@@ -1384,8 +1384,8 @@ Partial Public NotInheritable Class GSTwoSurvSM
       ComputeStagePower()
       SetFinalStageCounts()
 
-      ' MirrorBounds runs only when the third panel option is on and _hideDetails is 0.
-      If _hasThirdPanel <> 0 Then
+      ' MirrorBounds runs only when the simulation flag is on and _hideDetails is 0.
+      If _simulationFlag <> 0 Then
          If _hideDetails = 0 Then
             MirrorBounds()
          End If

@@ -182,7 +182,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
     ''' </summary>
     Private _hasFirstPanel As Integer
     Private _hasSecondPanel As Integer
-    Private _hasThirdPanel As Integer
+    Private _simulationFlag As Integer
     Private _hasFourthPanel As Integer
     Private _hasFifthPanel As Integer
     Private _hasSixthPanel As Integer

@@ -165,7 +165,7 @@ Private Cycle As Integer
 ''' </summary>
 Private ShowBoundaries As Integer
 Private ShowFutility As Integer
-Private ShowEffectSize As Integer
+Private SimulationFlag As Integer
 Private ShowSampleSize As Integer
 Private ShowPower As Integer
 Private ShowAlpha As Integer
