@@ -208,23 +208,23 @@ Partial Public NotInheritable Class DendroFrm
     End Sub
 
 
-    Private Sub ApplyLineGroups(ByRef CB As RenlevoControls.SplitButton, ByRef struct1 As LineGroupsStructure)
+    Private Sub ApplyLineGroups(ByRef CB As RenlevoControls.SplitButton, ByRef lineStyle As LineGroupsStructure)
         If Not _isInitialized Then
             AddHandler CB.GetWindowReady, AddressOf OnFillResetClick
             AddHandler CB.ButtonClicked, AddressOf OnLineSplitButtonClicked
             AddHandler CB.CustomButtonClicked, AddressOf LineButton_Click
         End If
-        Call PlotRenderer3.DrawLinePreview(0, CB, struct1)
+        Call PlotRenderer3.DrawLinePreview(0, CB, lineStyle)
     End Sub
 
-    Private Sub ApplySymbolImage(ByRef CB As RenlevoControls.SplitButton, ByRef struct1 As SymbolStructure)
+    Private Sub ApplySymbolImage(ByRef CB As RenlevoControls.SplitButton, ByRef symbolStyle As SymbolStructure)
         If Not _isInitialized Then
             AddHandler CB.ButtonClicked, AddressOf OnSymbolImageChanged
             AddHandler CB.CustomButtonClicked, AddressOf OnSymbolNameChanged
             AddHandler CB.GetWindowReady, AddressOf OnSymbolButtonClick
         End If
         ' The symbol preview is drawn into the button's existing image.
-        Call PlotFormFactory.DrawSymbolImage(3, struct1, CB.Image)
+        Call PlotFormFactory.DrawSymbolImage(3, symbolStyle, CB.Image)
 
     End Sub
 

@@ -34,12 +34,12 @@ Partial Public NotInheritable Class GSOnePoisson
 		Dim h As Integer
 		Dim outrow As Object
 		Dim r As Integer
-		Dim flag As Integer
+		Dim headerWritten As Integer
 		Dim StudY As Integer
 		Dim Star As String
 		Dim cnt As Integer
 		Dim r2 As Integer
-		Dim flag2 As Integer
+		Dim finalHeaderWritten As Integer
 
 		If i < Limit Then
 
@@ -122,7 +122,7 @@ a200:
 			For r = 1 To Looks(0).NumDels
 				If r = 1 And Looks(0).DelDesignFlag = 0 Then GoTo a300
 				If r = 2 And Looks(0).DelDataFlag = 0 Then GoTo a300
-				flag = 0
+				headerWritten = 0
 				' k is passed back to the caller. After the loop it holds the number of look rows
 				' written for the last scenario reported, which is Limit. If every scenario is
 				' skipped, k keeps the value passed in.
@@ -145,10 +145,10 @@ a200:
 				X = 0
 
 				For StudY = 1 To Limit
-					' flag and k are reset for each scenario, so the header and column headings
+					' headerWritten and k are reset for each scenario, so the header and column headings
 					' are written once, before the first look row of each scenario block.
-					If k = 0 Or flag = 0 Then
-						flag = 1
+					If k = 0 Or headerWritten = 0 Then
+						headerWritten = 1
 						AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1124535) & ListSamples.FormatNumberValue(Looks(i).Del(r).Delta, StringTable.ReadString(181898)), 0, Report)
 						AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1124598), 0, ListSamples.FormatNumberValue(SimulationCount, 0), 0, Report, 3)
 						AutoReportModule.AppendFormattedNumber(TextBuilder.FormatSeed(RandomSeed, SeedWasGenerated, StringTable.ReadString(532631)), 0, Report, 3)
@@ -931,10 +931,10 @@ a300:
 			For r2 = 1 To Looks(0).NumDels
 				If r2 = 1 And Looks(0).DelDesignFlag = 0 Then GoTo a400
 				If r2 = 2 And Looks(0).DelDataFlag = 0 Then GoTo a400
-				flag2 = 0
+				finalHeaderWritten = 0
 				k = 0
-				If k = 0 Or flag2 = 0 Then
-					flag2 = 1
+				If k = 0 Or finalHeaderWritten = 0 Then
+					finalHeaderWritten = 1
 					' The data scenario reports the difference of the two observed means at the
 					' final look instead of the stored delta.
 					If r2 = 2 Then

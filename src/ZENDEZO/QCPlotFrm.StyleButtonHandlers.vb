@@ -227,19 +227,19 @@ Partial Public NotInheritable Class QCPlotFrm
         ' number box it is attached to. The cast fails if the menu is opened from anything other
         ' than a NumericUpDown.
         Dim cln As ContextMenuStrip = CType(CType(sender, ToolStripMenuItem).Owner, ContextMenuStrip)
-        Dim num As System.Windows.Forms.NumericUpDown = CType(cln.SourceControl, System.Windows.Forms.NumericUpDown)
+        Dim upDown As System.Windows.Forms.NumericUpDown = CType(cln.SourceControl, System.Windows.Forms.NumericUpDown)
 
         ' Item text must be a whole number or CInt throws. A value outside the box's Minimum to
         ' Maximum range makes the Value setter throw.
-        num.Value = CInt(CType(sender, ToolStripMenuItem).Text)
+        upDown.Value = CInt(CType(sender, ToolStripMenuItem).Text)
     End Sub
 
     Private Sub HandleMarkerSizeMenuClick(sender As Object, e As EventArgs) Handles TSM2_1.Click, TSM2_2.Click, TSM2_3.Click, TSM2_4.Click, TSM2_5.Click, TSM2_6.Click, TSM2_7.Click, TSM2_8.Click, TSM2_9.Click, TSM2_10.Click, TSM2_11.Click
         Dim cln As ContextMenuStrip = CType(CType(sender, ToolStripMenuItem).Owner, ContextMenuStrip)
-        Dim num As System.Windows.Forms.NumericUpDown = CType(cln.SourceControl, System.Windows.Forms.NumericUpDown)
+        Dim upDown As System.Windows.Forms.NumericUpDown = CType(cln.SourceControl, System.Windows.Forms.NumericUpDown)
 
         ' Same rules as the line-width menu: integer item text, within the target box's range.
-        num.Value = CInt(CType(sender, ToolStripMenuItem).Text)
+        upDown.Value = CInt(CType(sender, ToolStripMenuItem).Text)
 
     End Sub
 End Class

@@ -6,11 +6,11 @@ Partial Public Class ScatterPlotErrorFrm
     Inherits Form
 
     Private Sub OnFillColorClick(d As Object, e As EventArgs)
-        Dim obj As SplitButton = d
+        Dim clickedButton As SplitButton = d
         ' SelectedIndex is 0-based; the fill preset is numbered from 1.
-        Dim index As Integer = obj.SelectedIndex + 1
+        Dim index As Integer = clickedButton.SelectedIndex + 1
         ' Targets are matched by control name, so each split button needs a distinct Name.
-        Select Case obj.Name
+        Select Case clickedButton.Name
             Case SplitButton02.Name
                 PlotRenderer3.UpdateSplitButtonImage(1, index, SplitButton02, _scatterPlot.PD.BackgroundFill)
             Case SplitButton01.Name
@@ -25,10 +25,10 @@ Partial Public Class ScatterPlotErrorFrm
     End Sub
 
     Private Sub OnColorTargetClicked(d As Object, e As EventArgs)
-        Dim obj As SplitButton = d
+        Dim clickedButton As SplitButton = d
         ' _errorCode is set before each EditFill, so it names the fill being edited while the
         ' editor runs.
-        Select Case obj.Name
+        Select Case clickedButton.Name
             Case SplitButton02.Name
                 _errorCode = 44
                 PlotRenderer3.EditFill(SplitButton02, _scatterPlot.PD.BackgroundFill, _decimalPlaces)
@@ -46,15 +46,15 @@ Partial Public Class ScatterPlotErrorFrm
     End Sub
 
     Private Sub OnPickerButtonClick(d As Object, e As EventArgs)
-        Dim obj As SplitButton = d
-        PlotRenderer3.PopulateSplitButtonImages(obj)
+        Dim clickedButton As SplitButton = d
+        PlotRenderer3.PopulateSplitButtonImages(clickedButton)
     End Sub
 
     Private Sub OnSymbolImageClick(d As Object, e As EventArgs)
-        Dim obj As SplitButton = d
+        Dim clickedButton As SplitButton = d
         ' The picked image index is 1-based; the first image selects symbol 1.
-        Dim Index As Integer = obj.SelectedIndex + 1
-        Select Case obj.Name
+        Dim Index As Integer = clickedButton.SelectedIndex + 1
+        Select Case clickedButton.Name
             Case ExtraSymbolSplitButton.Name
                 Dim Extra As Integer = CheckedList6.SelectedIndex + 1
                 AxisHelper.LoadSymbolStructureByIndex(Index, _scatterPlot.ExtraSymbols.Group(Extra))
@@ -65,8 +65,8 @@ Partial Public Class ScatterPlotErrorFrm
     End Sub
 
     Private Sub OnExtraSymbolClick(d As Object, e As EventArgs)
-        Dim obj As SplitButton = d
-        Select Case obj.Name
+        Dim clickedButton As SplitButton = d
+        Select Case clickedButton.Name
             Case ExtraSymbolSplitButton.Name
                 ' Stored symbol groups are 1-based: selecting row 2 edits Group(3), and the dialog
                 ' title ends in "3".
@@ -82,23 +82,23 @@ Partial Public Class ScatterPlotErrorFrm
     End Sub
 
     Private Sub OnImageButtonClick(d As Object, e As EventArgs)
-        Dim obj As SplitButton = d
-        PlotRenderer3.LoadExtendedButtons(obj)
+        Dim clickedButton As SplitButton = d
+        PlotRenderer3.LoadExtendedButtons(clickedButton)
     End Sub
 
     Private Sub OnMenuValueSelected(d As Object, e As EventArgs) Handles TMS6_1.Click, TMS6_2.Click, TMS6_3.Click, TMS6_4.Click, TMS6_5.Click, TMS6_6.Click, TMS6_7.Click, TMS6_8.Click, TMS6_9.Click, TMS6_10.Click, TMS6_11.Click
         ' The menu item's owner must be a ContextMenuStrip opened from a NumericUpDown; any other
         ' source control makes the cast throw.
         Dim owner As ContextMenuStrip = CType(CType(d, ToolStripMenuItem).Owner, ContextMenuStrip)
-        Dim num As NumericUpDown = CType(owner.SourceControl, NumericUpDown)
+        Dim upDown As NumericUpDown = CType(owner.SourceControl, NumericUpDown)
         ' The item text must parse as an integer, or CType throws InvalidCastException.
-        num.Value() = CType(CType(d, ToolStripMenuItem).Text, Integer)
+        upDown.Value() = CType(CType(d, ToolStripMenuItem).Text, Integer)
     End Sub
 
     Private Sub OnMenuValueChosen(d As Object, e As EventArgs) Handles TSM2_1.Click, TSM2_2.Click, TSM2_3.Click, TSM2_4.Click, TSM2_5.Click, TSM2_6.Click, TSM2_7.Click, TSM2_8.Click, TSM2_9.Click, TSM2_10.Click, TSM2_11.Click
         Dim owner As ContextMenuStrip = CType(CType(d, ToolStripMenuItem).Owner, ContextMenuStrip)
-        Dim num As NumericUpDown = CType(owner.SourceControl, NumericUpDown)
-        num.Value() = CType(CType(d, ToolStripMenuItem).Text, Integer)
+        Dim upDown As NumericUpDown = CType(owner.SourceControl, NumericUpDown)
+        upDown.Value() = CType(CType(d, ToolStripMenuItem).Text, Integer)
     End Sub
 
     Private Sub LoadLegendGroupSettings(d As Object, e As EventArgs)

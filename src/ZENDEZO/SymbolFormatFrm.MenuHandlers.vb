@@ -196,11 +196,11 @@ Partial Public NotInheritable Class SymbolFormatFrm
     ''' When not loading, the handler is attached before the assignment, so setting Value itself
     ''' raises OnRadiusValueChanged.
     ''' </summary>
-    Private Sub SetSpinBoxValue(ByRef num As RenlevoControls.SpinBoxNC, ByVal newValue As Integer)
+    Private Sub SetSpinBoxValue(ByRef spinBox As RenlevoControls.SpinBoxNC, ByVal newValue As Integer)
         If Not _isLoading Then
-            AddHandler num.ValueChanged, AddressOf OnRadiusValueChanged
+            AddHandler spinBox.ValueChanged, AddressOf OnRadiusValueChanged
         End If
-        num.Value = newValue
+        spinBox.Value = newValue
     End Sub
     ''' <summary>
     ''' Every radio in the group raises this, the one being cleared as well. Only the newly checked
