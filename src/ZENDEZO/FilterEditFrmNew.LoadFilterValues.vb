@@ -29,7 +29,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
   Private Sub LoadFilterValues(filter As AppEnums.FilterConditionType)
 
     Dim myValue() As String
-    Dim num As Double
+    Dim maxListed As Double
     Dim i As Integer
     Dim j As Integer
     Dim k As Integer
@@ -63,9 +63,9 @@ Partial Public NotInheritable Class FilterEditFrmNew
     ' The flag is cleared at once, so a second call does nothing until the flag is set again.
     If _isAdvancedMode Then
       ReDim myValue(0)
-      ' num caps how many distinct data values are listed. Zero means no cap and becomes
-      ' Integer.MaxValue, so the later CInt(num) cannot overflow.
-      num = GlobalSettings.ActiveFontIndex
+      ' maxListed caps how many distinct data values are listed. Zero means no cap and becomes
+      ' Integer.MaxValue, so the later CInt(maxListed) cannot overflow.
+      maxListed = GlobalSettings.ActiveFontIndex
       ReDim itemRepeated(0)
       _isAdvancedMode = False
 
@@ -73,8 +73,8 @@ Partial Public NotInheritable Class FilterEditFrmNew
       ' starts.
       Application.DoEvents()
       Cursor.Current = Cursors.WaitCursor
-      If num = 0 Then
-        num = 2147483647
+      If maxListed = 0 Then
+        maxListed = Integer.MaxValue
       End If
 
       '' get grid by variable field
@@ -166,7 +166,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
           '' filter conditions type 
           If filter.ConditionType = AppEnums.ConditionKind.Range Then
             '' check max items in combo list
-            If idx > num Then idx = CInt(num)
+            If idx > maxListed Then idx = CInt(maxListed)
 
             '' load values
             For j = 1 To idx
@@ -245,7 +245,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
           ReDim Preserve aux(idx)
 
           '' check max items in combo list
-          If idx > num Then idx = CInt(num)
+          If idx > maxListed Then idx = CInt(maxListed)
 
           '' add the selected values to the list
           allQty = idx + selectedIdx
@@ -351,7 +351,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
           Next j
           If filter.ConditionType = AppEnums.ConditionKind.Range Then
             '' check max items in combo list
-            If charAuxIdx > num Then charAuxIdx = CInt(num)
+            If charAuxIdx > maxListed Then charAuxIdx = CInt(maxListed)
             '' load values
             For j = 1 To charAuxIdx
               ''' load lstValues and Filter values
@@ -407,7 +407,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
           ReDim Preserve auxStr(charAuxIdx)
 
           '' check max items in combo list
-          If charAuxIdx > num Then charAuxIdx = CInt(num)
+          If charAuxIdx > maxListed Then charAuxIdx = CInt(maxListed)
 
           '' add the selected values to the list
           allQtyStr = charAuxIdx + charSelIdx

@@ -72,10 +72,10 @@ Partial Public NotInheritable Class ForestPlotFrm
         Next cnt
 
         'following will change top def label in all tab pages
-        For Each obj As TabPage In MainTabs.TabPages
+        For Each page As TabPage In MainTabs.TabPages
             ' Only direct children of each tab page are searched, so nested labels keep their
             ' text.
-            For Each cnt In obj.Controls
+            For Each cnt In page.Controls
                 If TypeOf cnt Is RenlevoControls.PanelLabelTop Then
                     iTmp = SeriesModule.ParseIntegerField(cnt.Name)
                     CType(cnt, PanelLabelTop).LabelText = _panelLabelTexts(iTmp)
