@@ -420,9 +420,9 @@ Namespace ZENDEZO
             ' 5, 132 and 180 so no empty gap is left where they stood.
             LabelSlot94.Visible = False
             Me.GetComboBoxSlot92.Visible = False
-            LabelSlot37.Left = CInt(5)
-            SpinBoxSlot38.Left = CInt(132)
-            LabelSlot36.Left = CInt(180)
+            LabelSlot37.Left = 5
+            SpinBoxSlot38.Left = 132
+            LabelSlot36.Left = 180
             
             ' The Tag strings are set here at run time; any code that reads them must match them
             ' exactly.

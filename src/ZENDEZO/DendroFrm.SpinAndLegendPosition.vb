@@ -41,13 +41,13 @@ Partial Public NotInheritable Class DendroFrm
                 Case SpinBoxControl8.Name
                     ' MarginInside, Margin and PlotData.Margin are four-slot arrays indexed 0 to
                     ' 3.
-                    _dendro.Legend.MarginInside(CInt(0)) = SpinBoxControl8.Value
+                    _dendro.Legend.MarginInside(0) = SpinBoxControl8.Value
                 Case SpinBoxControl7.Name
-                    _dendro.Legend.MarginInside(CInt(1)) = SpinBoxControl7.Value
+                    _dendro.Legend.MarginInside(1) = SpinBoxControl7.Value
                 Case SpinBoxControl6.Name
-                    _dendro.Legend.MarginInside(CInt(2)) = SpinBoxControl6.Value
+                    _dendro.Legend.MarginInside(2) = SpinBoxControl6.Value
                 Case SpinBoxControl5.Name
-                    _dendro.Legend.MarginInside(CInt(3)) = SpinBoxControl5.Value
+                    _dendro.Legend.MarginInside(3) = SpinBoxControl5.Value
 
                 Case SpinBoxControl4.Name
                     _dendro.Legend.MarginInsideBetweenColumns = SpinBoxControl4.Value
@@ -59,13 +59,13 @@ Partial Public NotInheritable Class DendroFrm
                     _dendro.Legend.MarginInsideBetweenSymText = SpinBoxControl11.Value
 
                 Case LeafSpacingSpinBox.Name
-                    _dendro.Legend.Margin(CInt(0)) = LeafSpacingSpinBox.Value
+                    _dendro.Legend.Margin(0) = LeafSpacingSpinBox.Value
                 Case SpinBoxControl1.Name
-                    _dendro.Legend.Margin(CInt(1)) = SpinBoxControl1.Value
+                    _dendro.Legend.Margin(1) = SpinBoxControl1.Value
                 Case SpinBoxControl2.Name
-                    _dendro.Legend.Margin(CInt(2)) = SpinBoxControl2.Value
+                    _dendro.Legend.Margin(2) = SpinBoxControl2.Value
                 Case SpinBoxControl3.Name
-                    _dendro.Legend.Margin(CInt(3)) = SpinBoxControl3.Value
+                    _dendro.Legend.Margin(3) = SpinBoxControl3.Value
 
                 Case SpinBoxFive.Name
                     _dendro.Legend.SpacingAfter = SpinBoxFive.Value
@@ -78,14 +78,14 @@ Partial Public NotInheritable Class DendroFrm
                     _dendro.Legend.ShiftH = ScaleSpinBox.Value
 
                 Case SpinBoxControl10.Name
-                    _dendro.Legend.SymbolLabels(CInt(0)).SymbolSize = SpinBoxControl10.Value
+                    _dendro.Legend.SymbolLabels(0).SymbolSize = SpinBoxControl10.Value
                 Case GetSpinBoxControl9().Name
                     ' The list position is mapped through _dendroOrderC before indexing SLab. For
                     ' example, selected row 2 uses SLab(_dendroOrderC(3)). Slot 0 is written only
                     ' by GetSpinBoxControl10.
                     _dendro.Legend.SymbolLabels(_dendroOrderC(CheckedListFirst().SelectedIndex + 1)).SymbolSize = GetSpinBoxControl9().Value
                 Case SpinBox4.Name
-                    _dendro.Legend.GroupLabels(CInt(0)).SymbolSize = SpinBox4.Value
+                    _dendro.Legend.GroupLabels(0).SymbolSize = SpinBox4.Value
                 Case GetSpinBoxB().Name
                     ' Group rows go through Legend.GroupOrder. GLab(0) is set separately by
                     ' GetSpinBox4.
@@ -105,13 +105,13 @@ Partial Public NotInheritable Class DendroFrm
                     _dendro.Legend.SymbolLabels(_dendroOrderC(CheckedListFirst().SelectedIndex + 1)).VerticalSpace = SpinBoxThird().Value
 
                 Case SpinBoxThree.Name
-                    _dendro.Legend.ValueLabels2(CInt(0)).Width = SpinBoxThree.Value
+                    _dendro.Legend.ValueLabels2(0).Width = SpinBoxThree.Value
 
                 Case GetSpinBoxTwo().Name
                     _dendro.Legend.ValueLabels2(_vLabIndexes(CheckedListSecond().SelectedIndex + 1)).Width = GetSpinBoxTwo().Value
 
                 Case SpinBoxFour.Name
-                    _dendro.Legend.ValueLabels2(CInt(0)).Length = SpinBoxFour.Value
+                    _dendro.Legend.ValueLabels2(0).Length = SpinBoxFour.Value
 
                 Case GetSpinBoxOne().Name
                     _dendro.Legend.ValueLabels2(_vLabIndexes(CheckedListSecond().SelectedIndex + 1)).Length = GetSpinBoxOne().Value
@@ -119,16 +119,16 @@ Partial Public NotInheritable Class DendroFrm
                 Case NcSpinBox01.Name
                     ' The box numbers do not follow the slot order: 04 sets 0, 03 sets 1, 01 sets
                     ' 2, 02 sets 3.
-                    _dendro.PlotData.Margin(CInt(2)) = NcSpinBox01.Value
+                    _dendro.PlotData.Margin(2) = NcSpinBox01.Value
 
                 Case NcSpinBox02.Name
-                    _dendro.PlotData.Margin(CInt(3)) = NcSpinBox02.Value
+                    _dendro.PlotData.Margin(3) = NcSpinBox02.Value
 
                 Case NcSpinBox04.Name
-                    _dendro.PlotData.Margin(CInt(0)) = NcSpinBox04.Value
+                    _dendro.PlotData.Margin(0) = NcSpinBox04.Value
 
                 Case NcSpinBox03.Name
-                    _dendro.PlotData.Margin(CInt(1)) = NcSpinBox03.Value
+                    _dendro.PlotData.Margin(1) = NcSpinBox03.Value
 
                 Case CountSpinBox.Name
                     _dendro.Dendro.NonClusterTransparency = CountSpinBox.Value

@@ -37,8 +37,8 @@ Partial Public NotInheritable Class GSOnePoissonSM
 
             ' rCnt was just reset to 0, so the heading block runs on every call that gets this
             ' far.
-            If rCnt = CInt(0) Or rCntwasjustincemented = CInt(0) Then
-                rCntwasjustincemented = CInt(1)
+            If rCnt = 0 Or rCntwasjustincemented = 0 Then
+                rCntwasjustincemented = 1
                 AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1125449) & Look.ToString & StringTable.ReadString(37224), 0, _heReport)
 
                 If _exportMode = 0 Then
