@@ -462,8 +462,8 @@ Partial Public NotInheritable Class GSOneMeanT
             ' The row count is clamped so that it is never below 1.
             If Column3Index < 1 Then Column3Index = 1
             Call ProcDataHelpers.InitializeFactors(Panels(63).V(0), 0, 0, Column5Index, FactorLevels)
-            Decimals = SpecParser.ParseSingleIndex(1, Panels(121).V(0))
-            MethodSpec = Decimals.ToString()
+            FactorVarNo = SpecParser.ParseSingleIndex(1, Panels(121).V(0))
+            MethodSpec = FactorVarNo.ToString()
             HypoCode = 1
             Call ProcDataHelpers.InitializeFactors(MethodSpec, 0, 0, HypoCode, FactorTable)
 

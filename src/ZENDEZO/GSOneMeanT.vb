@@ -162,7 +162,7 @@ Namespace ZENDEZO
 
 		Private ValueSetting As Values.ValueType
 
-		Private Decimals As Integer
+		Private FactorVarNo As Integer
 
 		Private ModeText As String
 

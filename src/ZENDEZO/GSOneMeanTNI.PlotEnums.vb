@@ -2,7 +2,7 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class GSOneMeanTNI
 
     ''' <summary>The time factor index read from panel 121 for each stage.</summary>
-    Private MethodCode As Integer
+    Private FactorVarNo As Integer
 
     ''' <summary>
     ''' The plot settings the group sequential charts pass, with the values the sibling procedures

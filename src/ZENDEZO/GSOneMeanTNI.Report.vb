@@ -433,8 +433,8 @@ Partial Public NotInheritable Class GSOneMeanTNI
 					_lineWidth = 1
 				End If
 				ProcDataHelpers.InitializeFactors(PanelObjects(63).V(0), 0, 0, _gridColumns, _interactionFactors)
-				MethodCode = SpecParser.ParseSingleIndex(1, PanelObjects(121).V(0))
-				FactorText = MethodCode.ToString()
+				FactorVarNo = SpecParser.ParseSingleIndex(1, PanelObjects(121).V(0))
+				FactorText = FactorVarNo.ToString()
 				FactorCount = 1
 				ProcDataHelpers.InitializeFactors(FactorText, 0, 0, FactorCount, _timeFactors)
 				' Exactly one time factor is required.

@@ -465,8 +465,8 @@ Partial Public NotInheritable Class GSOneMeanTSM
 
 				Call ProcDataHelpers.InitializeFactors(PanelObjects(63).V(0), 0, 0, GridStep, ResponseFactors)
 
-				SelectedIndex = SpecParser.ParseSingleIndex(1, PanelObjects(121).V(0))
-				tempObj = SelectedIndex.ToString()
+				FactorVarNo = SpecParser.ParseSingleIndex(1, PanelObjects(121).V(0))
+				tempObj = FactorVarNo.ToString()
 				' bGood must come back as 1, and GridStep must be positive, or the run ends with a
 				' message.
 				bGood = 1

@@ -98,7 +98,7 @@ Partial Public NotInheritable Class GSOneMeanTSM
 	Private ToleranceValue As Double
 	Private ColorIndex As Integer
 	Private ReferenceValue As Reporting.Values.ValueType
-	Private SelectedIndex As Integer
+	Private FactorVarNo As Integer
 	Private SelectedItemName As String
 	Private _looks() As Reporting.GroupSequentialModule.LookType
 	Private InteractionFactors() As Reporting.Factors.FactorType

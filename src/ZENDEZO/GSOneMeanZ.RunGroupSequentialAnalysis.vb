@@ -453,8 +453,8 @@ Partial Public NotInheritable Class GSOneMeanZ
             ' The fourth argument is read back as a count. The factorCount check below uses the
             ' same position.
             ProcDataHelpers.InitializeFactors(_panelObjects(63).V(0), 0, 0, FontSize, DerivedFactors)
-            ActiveTabIndex = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
-            factorSpec = ActiveTabIndex.ToString()
+            FactorVarNo = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
+            factorSpec = FactorVarNo.ToString()
             factorCount = 1
             ProcDataHelpers.InitializeFactors(factorSpec, 0, 0, factorCount, CovariateFactors)
             ' The covariate spec is built from one parsed index, so anything other than exactly

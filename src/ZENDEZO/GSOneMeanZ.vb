@@ -85,7 +85,7 @@ Partial Public NotInheritable Class GSOneMeanZ
    Private CriticalValue As Double
    Private SelectedColumn As Integer
    Private ValueSettings As Values.ValueType
-   Private ActiveTabIndex As Integer
+   Private FactorVarNo As Integer
    Private FilterExpression As String
    Private _looks As GroupSequentialModule.LookType()
    Private CovariateFactors As Factors.FactorType()

@@ -787,8 +787,8 @@ Partial Public NotInheritable Class GSOneMeanZNI
                     Top = 1
                 End If
                 ProcDataHelpers.InitializeFactors(_panelObjects(63).V(0), 0, 0, Bottom, Groups)
-                Offset = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
-                Dim methodCode As Object = Offset.ToString()
+                FactorVarNo = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
+                Dim methodCode As Object = FactorVarNo.ToString()
                 Dim factorStatus As Integer = 1
                 ProcDataHelpers.InitializeFactors(methodCode, 0, 0, factorStatus, Levels)
                 If factorStatus <> 1 Then

@@ -84,7 +84,7 @@ Partial Public NotInheritable Class GSOneMeanZNI
     Private Tolerance As Double
     Private Version As Integer
     Private Value As Values.ValueType
-    Private Offset As Integer
+    Private FactorVarNo As Integer
     Private Location As String
     Private Looks() As GroupSequentialModule.LookType
     Private Levels() As Factors.FactorType

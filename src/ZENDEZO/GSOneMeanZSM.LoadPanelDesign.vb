@@ -465,8 +465,8 @@ Namespace ZENDEZO
 
                 ProcDataHelpers.InitializeFactors(_panelItems(63).V(0), 0, 0, RulerCount, SecondaryLevels)
 
-                ValueFormatIndex = SpecParser.ParseSingleIndex(1, _panelItems(121).V(0))
-                factorSpec = ValueFormatIndex.ToString()
+                FactorVarNo = SpecParser.ParseSingleIndex(1, _panelItems(121).V(0))
+                factorSpec = FactorVarNo.ToString()
                 ' The status starts at 1, and any other value after InitializeFactors ends the run
                 ' with a message.
                 factorStatus = 1

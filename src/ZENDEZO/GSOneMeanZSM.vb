@@ -82,7 +82,7 @@ Partial Public NotInheritable Class GSOneMeanZSM
     Private ScaleFactor As Double
     Private ValueTypeIndex As Integer
     Private ValueDescriptor As Reporting.Values.ValueType
-    Private ValueFormatIndex As Integer
+    Private FactorVarNo As Integer
     Private ValueFormatText As String
     Private Looks() As Reporting.GroupSequentialModule.LookType
     Private FactorLevels() As Reporting.Factors.FactorType

@@ -466,8 +466,8 @@ Namespace ZENDEZO
                 For Rank = 1 To SecondBreakParameter.MaxBreaks
                     SecondFactors(Rank).Varin = SpecParser.ParseSingleIndex(0, AllFactors(Rank).Var.VarNo.ToString)
                 Next
-                Height = SpecParser.ParseSingleIndex(1, PanelObjects(121).V(0))
-                factorSpec = Height.ToString
+                FactorVarNo = SpecParser.ParseSingleIndex(1, PanelObjects(121).V(0))
+                factorSpec = FactorVarNo.ToString
                 factorCount = 1
                 Call ProcDataHelpers.InitializeFactors(factorSpec, 0, 0, factorCount, InteractionFactors)
                 ' This single-factor check runs before the PageCount check, so its message takes

@@ -148,7 +148,7 @@ Partial Public NotInheritable Class GSOnePoisson
     Private EndValue As Reporting.Values.ValueType
     'for scale calculation depends upon whether timetype is Cumulative or Single
     'has Cum.. assume Single
-    Private Height As Integer
+    Private FactorVarNo As Integer
     'for number of factors for Validation (need at least one for exact F test)
     Private TextValue As String                  'rates.  Need No sample for event, then delimracted list of rates
     ''' <summary>

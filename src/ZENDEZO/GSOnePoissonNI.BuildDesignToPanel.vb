@@ -521,8 +521,8 @@ Partial Public NotInheritable Class GSOnePoissonNI
 				CurrentFactors(Sign).Varin = SpecParser.ParseSingleIndex(0, ExtraFactorList(Sign).Var.VarNo.ToString)
 			Next Sign
 
-			MaximumIndex = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
-			factorSpec = MaximumIndex.ToString
+			FactorVarNo = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
+			factorSpec = FactorVarNo.ToString
 			colobj = 1
 			ProcDataHelpers.InitializeFactors(factorSpec, 0, 0, colobj, ReportFactors)
 			' Exactly one row-grouping variable is accepted.

@@ -217,7 +217,7 @@ Partial Public NotInheritable Class GSOnePoissonNI
    Private Increment As Double
    Private Index As Integer
    Private MinimumValue As Reporting.Values.ValueType
-   Private MaximumIndex As Integer
+   Private FactorVarNo As Integer
    Private DataLabel As String
    Private _looks As Reporting.GroupSequentialModule.LookType()
    Private ReportFactors As Reporting.Factors.FactorType()

@@ -522,8 +522,8 @@ Partial Public NotInheritable Class GSOnePoissonSM
                     _secondDesignFactors(_weightIndex).Varin = SpecParser.ParseSingleIndex(0, _randomFactors(_weightIndex).Var.VarNo.ToString)
                 Next
 
-                _decimalPlaces = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
-                Dim methodText As Object = _decimalPlaces.ToString
+                _factorVarNo = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
+                Dim methodText As Object = _factorVarNo.ToString
                 Dim methodFlag As Integer = 1
                 ProcDataHelpers.InitializeFactors(methodText, 0, 0, methodFlag, _interactionFactors)
                 ' methodFlag starts at 1, and any other value after InitializeFactors is fatal.

@@ -99,7 +99,7 @@ Namespace ZENDEZO
         Dim _dispersionParameter As Double
         Dim _seedValue As Integer
         Dim _secondParameterValue As Reporting.Values.ValueType
-        Dim _decimalPlaces As Integer
+        Dim _factorVarNo As Integer
         Dim _caption As String
         Dim _lookTypes() As Reporting.GroupSequentialModule.LookType
         Dim _interactionFactors() As Reporting.Factors.FactorType

@@ -449,8 +449,8 @@ Partial Public NotInheritable Class GSOneProp
 				For ThresholdIndex = 1 To SecondaryBreakParameter.MaxBreaks
 					SecondaryFactors(ThresholdIndex).Varin = SpecParser.ParseSingleIndex(0, ExtraFactors(ThresholdIndex).Var.VarNo.ToString())
 				Next
-				SelectedIndex = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
-				MethodValue = SelectedIndex.ToString()
+				FactorVarNo = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
+				MethodValue = FactorVarNo.ToString()
 				MethodCount = 1
 				ProcDataHelpers.InitializeFactors(MethodValue, 0, 0, MethodCount, LookupFactors)
 				' Exactly one method factor is accepted; any other count stops with an input

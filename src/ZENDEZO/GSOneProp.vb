@@ -107,7 +107,7 @@ Partial Public NotInheritable Class GSOneProp
     Private AxisScale As Double
     Private ColumnIndex As Integer
     Private SecondParameterValue As Values.ValueType
-    Private SelectedIndex As Integer
+    Private FactorVarNo As Integer
     Private SelectedName As String
     Private _looks() As GroupSequentialModule.LookType
     Private LookupFactors() As Factors.FactorType

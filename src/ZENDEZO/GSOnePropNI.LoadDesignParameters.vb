@@ -541,8 +541,8 @@ Namespace ZENDEZO
 				Next
 
 				'' Since Paired Test, _panelObjects(121).V(0) is always first factor  
-				Rank = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
-				rankSpec = Rank.ToString
+				FactorVarNo = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
+				rankSpec = FactorVarNo.ToString
 				rankCount = 1
 				ProcDataHelpers.InitializeFactors(rankSpec, 0, 0, rankCount, ResponseFactors)
 				' The response spec must resolve to exactly one factor. This check comes before

@@ -95,7 +95,7 @@ Partial Public NotInheritable Class GSOnePropNI
 	Private Scale As Double
 	Private TickCount As Integer
 	Private ComparisonValue As Reporting.Values.ValueType
-	Private Rank As Integer
+	Private FactorVarNo As Integer
 	Private FileName As String
 	Private _looks() As Reporting.GroupSequentialModule.LookType
 	Private ResponseFactors() As Reporting.Factors.FactorType

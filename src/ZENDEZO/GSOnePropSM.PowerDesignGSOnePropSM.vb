@@ -459,8 +459,8 @@ Partial Public NotInheritable Class GSOnePropSM
             For Priority = 1 To BreakParameterList.MaxBreaks
                 FactorList(Priority).Varin = Reporting.SpecParser.ParseSingleIndex(0, ResponseFactors(Priority).Var.VarNo.ToString())
             Next
-            SortOrder = Reporting.SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
-            sortSpec = SortOrder.ToString()
+            FactorVarNo = Reporting.SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
+            sortSpec = FactorVarNo.ToString()
             ' The flag is preset to 1 before the call, and the spec is treated as valid only if it
             ' is still 1 afterward.
             sortFound = 1

@@ -116,7 +116,7 @@ Private _storedStage As Integer
 Private Scale As Double
 Private Precision As Integer
 Private ThresholdValue As Reporting.Values.ValueType
-Private SortOrder As Integer
+Private FactorVarNo As Integer
 Private SelectedLabel As String
 Private _looks() As Reporting.GroupSequentialModule.LookType
 Private OutcomeFactors() As Reporting.Factors.FactorType

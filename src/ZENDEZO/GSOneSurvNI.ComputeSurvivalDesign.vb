@@ -303,8 +303,8 @@ Partial Public NotInheritable Class GSOneSurvNI
         ' Proportions are scaled to the time axis, so 0.5 with a scale of 24 gives 12.
         For i = 1 To NumStgs : _yValues(i) = Looks(0).InfoPropsActTime(i) * TimeScale : Next
 
-        _sortOrder = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
-        FactorSpec = _sortOrder.ToString() : FactorCount = 1
+        _factorVarNo = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
+        FactorSpec = _factorVarNo.ToString() : FactorCount = 1
         Call ProcDataHelpers.InitializeFactors(FactorSpec, 0, 0, FactorCount, _factorLevels)
         ' The sort entry must resolve to exactly one factor.
         If FactorCount <> 1 Then _fontFamily = StringTable.ReadString(1128272) : GoTo ErrorHandler

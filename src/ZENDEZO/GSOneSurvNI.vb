@@ -105,7 +105,7 @@ Partial Public NotInheritable Class GSOneSurvNI
 	Private _lineWidth As Double
 	Private _pointCount As Integer
 	Private _secondaryValue As Reporting.Values.ValueType
-	Private _sortOrder As Integer
+	Private _factorVarNo As Integer
 	Private _sortKey As String
 	Private DesignVariance As Double
 	Private _maxValue As Double

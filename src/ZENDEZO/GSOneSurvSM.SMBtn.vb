@@ -528,8 +528,8 @@ Partial Public NotInheritable Class GSOneSurvSM
                 _yValues(TStbo) = Looks(0).InfoPropsActTime(TStbo) * TimeScale
             Next TStbo
 
-            _yearCount = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
-            varSpec = _yearCount.ToString()
+            _factorVarNo = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
+            varSpec = _factorVarNo.ToString()
             numVars = 1
             ProcDataHelpers.InitializeFactors(varSpec, 0, 0, numVars, _factorChoices)
             ' The time specification must resolve to exactly one variable.

@@ -154,7 +154,7 @@ Partial Public NotInheritable Class GSOneSurvSM
         Private _ratioStep As Double
         Private _columnIndex As Integer
         Private _upperLimitValue As Reporting.Values.ValueType
-        Private _yearCount As Integer
+        Private _factorVarNo As Integer
         Private _legendText As String
         ''' <summary>
         ''' Variance, TimeScale and _scaleFactor start at 0.0. Dividing by them before they are set

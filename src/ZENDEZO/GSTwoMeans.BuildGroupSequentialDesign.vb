@@ -436,8 +436,8 @@ Partial Public NotInheritable Class GSTwoMeans
                 IntSetting13 = 1
             End If
             ProcDataHelpers.InitializeFactors(_panelObjects(63).V(0), 0, 0, IntSetting15, FactorsQuaternary)
-            IntSetting09 = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
-            MethodSpec = IntSetting09.ToString()
+            FactorVarNo = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
+            MethodSpec = FactorVarNo.ToString()
             NumMethods = 1
             ProcDataHelpers.InitializeFactors(MethodSpec, 0, 0, NumMethods, FactorsTertiary)
             ' The method spec is built from one parsed index. Anything other than exactly one

@@ -82,7 +82,7 @@ Partial Public NotInheritable Class GSTwoMeans
     Private Ratio As Double
     Private IntSetting08 As Integer
     Private ValueKind As Values.ValueType
-    Private IntSetting09 As Integer
+    Private FactorVarNo As Integer
     Private TextValue01 As String
     Private _looks As GroupSequentialModule.LookType()
     Private FactorsTertiary As Factors.FactorType()

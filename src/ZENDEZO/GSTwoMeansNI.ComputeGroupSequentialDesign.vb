@@ -628,8 +628,8 @@ Namespace ZENDEZO
                 If (_sortOrder < 1) Then _sortOrder = 1
                 Call Reporting.ProcDataHelpers.InitializeFactors(_panelObjects(63).V(0), 0, 0, _columnSpacing, _allFactors)
 
-                _precisionDigits = Reporting.SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
-                methodSpec = _precisionDigits.ToString()
+                _factorVarNo = Reporting.SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
+                methodSpec = _factorVarNo.ToString()
                 numMethods = 1
                 Call Reporting.ProcDataHelpers.InitializeFactors(methodSpec, 0, 0, numMethods, _tertiaryFactors)
                 ' Exactly one method has to result from the single index. Any other count stops

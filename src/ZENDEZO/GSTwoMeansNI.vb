@@ -97,7 +97,7 @@ Partial Public NotInheritable Class GSTwoMeansNI
     Private _finalStage As Integer, _axisScale As Double
     Private _tickCount As Integer
     Private _valueSpec As Reporting.Values.ValueType
-    Private _precisionDigits As Integer
+    Private _factorVarNo As Integer
 
 
     Private _styleName As String

@@ -500,8 +500,8 @@ Partial Public NotInheritable Class GSTwoMeansSM
             ProcDataHelpers.InitializeFactors(_panelObjects(63).V(0), 0, 0, _gridColumns, _factorsQuaternary)
             ' The parsed index is turned back into a string and parsed as a factor list. It must
             ' yield exactly one factor, otherwise the design aborts.
-            _decimalCount = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
-            factorSpec = _decimalCount.ToString()
+            _factorVarNo = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
+            factorSpec = _factorVarNo.ToString()
             factorCount = 1
             ProcDataHelpers.InitializeFactors(factorSpec, 0, 0, factorCount, _factorsTertiary)
             If factorCount <> 1 Then

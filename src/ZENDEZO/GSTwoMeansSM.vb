@@ -92,7 +92,7 @@ Partial Public NotInheritable Class GSTwoMeansSM
     Private _riskRatio As Double
     Private _tailMode As Integer
     Private _valueKind As Reporting.Values.ValueType
-    Private _decimalCount As Integer
+    Private _factorVarNo As Integer
     Private _formulaText As String
     Private _looks() As Reporting.GroupSequentialModule.LookType
     Private _factorsTertiary() As Reporting.Factors.FactorType

@@ -511,8 +511,8 @@ Partial Public NotInheritable Class GSTwoMeansT
 
             ProcDataHelpers.InitializeFactors(_panelObjects(63).V(0), 0, 0, _gridColumns, _factorsCopy)
 
-            _valueCount = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
-            valueText = _valueCount.ToString()
+            _factorVarNo = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
+            valueText = _factorVarNo.ToString()
             factorCount = 1
             ProcDataHelpers.InitializeFactors(valueText, 0, 0, factorCount, _factorsRef)
             ' The value count must resolve to exactly one factor; anything else ends the run.

@@ -89,7 +89,7 @@ Partial Public NotInheritable Class GSTwoMeansT
     Private _timeScale As Double
     Private _lowerLimit As Integer
     Private _valueOne As Reporting.Values.ValueType
-    Private _valueCount As Integer
+    Private _factorVarNo As Integer
     Private _sortOrder As String
     Private _looks As Reporting.GroupSequentialModule.LookType()
     Private _factorsRef As Reporting.Factors.FactorType()

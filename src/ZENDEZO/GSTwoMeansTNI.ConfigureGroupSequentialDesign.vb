@@ -452,8 +452,8 @@ Namespace ZENDEZO
 
 					ProcDataHelpers.InitializeFactors(_panelObjects(63).V(0), 0, 0, Height, _factorData)
 
-					Rank = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
-					RankText = Rank.ToString()
+					FactorVarNo = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
+					RankText = FactorVarNo.ToString()
 					' FactorOk goes in as 1. Any other value after the call means the factor spec
 					' failed.
 					FactorOk = 1

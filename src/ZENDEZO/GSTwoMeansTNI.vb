@@ -82,7 +82,7 @@ Partial Public NotInheritable Class GSTwoMeansTNI
     Dim Ratio As Double
     Dim Count As Integer
     Dim _firstVar As Reporting.Values.ValueType
-    Dim Rank As Integer
+    Dim FactorVarNo As Integer
     Dim AxisLabel As String
     Dim _looks() As Reporting.GroupSequentialModule.LookType
     Dim _factorTerms() As Reporting.Factors.FactorType

@@ -419,8 +419,8 @@ Partial Public NotInheritable Class GSTwoMeansTSM
             _lastRow = 1
          End If
          ProcDataHelpers.InitializeFactors(PanelObjects(63).V(0), 0, 0, _fontSize, _factorRows)
-         _plotHeight = SpecParser.ParseSingleIndex(1, PanelObjects(121).V(0))
-         heightText = _plotHeight.ToString()
+         _factorVarNo = SpecParser.ParseSingleIndex(1, PanelObjects(121).V(0))
+         heightText = _factorVarNo.ToString()
          factorCount = 1
          ProcDataHelpers.InitializeFactors(heightText, 0, 0, factorCount, _factorsA)
          ' The height setting must resolve to exactly one factor and the font count must be

@@ -472,8 +472,8 @@ Partial Public NotInheritable Class GSTwoPoissons
             For Epoch = 1 To BreakParamsSecondary.MaxBreaks
                 FactorsSecondary(Epoch).Varin = SpecParser.ParseSingleIndex(0, Levels(Epoch).Var.VarNo.ToString())
             Next
-            Order = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
-            OrderObj = Order.ToString()
+            FactorVarNo = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
+            OrderObj = FactorVarNo.ToString()
             OrderCheck = 1
             ProcDataHelpers.InitializeFactors(OrderObj, 0, 0, OrderCheck, Categories)
             If OrderCheck <> 1 Then

@@ -87,7 +87,7 @@ Partial Public NotInheritable Class GSTwoPoissons
     Private Scale As Double
     Private Rows As Integer
     Private Value As Reporting.Values.ValueType
-    Private Order As Integer
+    Private FactorVarNo As Integer
     Private Description As String
     Private _looks As Reporting.GroupSequentialModule.LookType()
     Private Categories As Reporting.Factors.FactorType()

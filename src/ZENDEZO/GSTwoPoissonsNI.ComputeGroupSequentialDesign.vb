@@ -502,8 +502,8 @@ Namespace ZENDEZO
                     FactorList(TrialCount).Varin = SpecParser.ParseSingleIndex(0, InteractionFactors(TrialCount).Var.VarNo.ToString())
                 Next
 
-                Sequence = SpecParser.ParseSingleIndex(1, PanelObjects(121).V(0))
-                SeqObj = Sequence.ToString()
+                FactorVarNo = SpecParser.ParseSingleIndex(1, PanelObjects(121).V(0))
+                SeqObj = FactorVarNo.ToString()
                 SeqFound = 1
                 ProcDataHelpers.InitializeFactors(SeqObj, 0, 0, SeqFound, CovariateFactors)
                 ' The sequence variable must resolve to exactly one factor, and at least one

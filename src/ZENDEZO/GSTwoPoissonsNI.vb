@@ -95,7 +95,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 	Private Tolerance As Double
 	Private PrecisionDigits As Integer
 	Private MinValue As Reporting.Values.ValueType
-	Private Sequence As Integer
+	Private FactorVarNo As Integer
 	Private Formula As String
 	Private _looks() As Reporting.GroupSequentialModule.LookType
 	Private CovariateFactors() As Reporting.Factors.FactorType

@@ -476,8 +476,8 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
                 _covariateFactors(_hiddenCount).Varin = SpecParser.ParseSingleIndex(0, _resultFactors(_hiddenCount).Var.VarNo.ToString())
             Next
 
-            _colorIndex = SpecParser.ParseSingleIndex(1, PanelObjects(121).V(0))
-            colorText = _colorIndex.ToString()
+            _factorVarNo = SpecParser.ParseSingleIndex(1, PanelObjects(121).V(0))
+            colorText = _factorVarNo.ToString()
             colorCount = 1
             ProcDataHelpers.InitializeFactors(colorText, 0, 0, colorCount, _interactionFactors)
             ' The colour variable spec must resolve to exactly one factor, and at least one factor

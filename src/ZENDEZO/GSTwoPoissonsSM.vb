@@ -108,7 +108,7 @@ Partial Public NotInheritable Class GSTwoPoissonsSM
     Private _marginValue As Double
     Private _fontSize As Integer
     Private _minimumValue As Reporting.Values.ValueType
-    Private _colorIndex As Integer
+    Private _factorVarNo As Integer
     Private _labelFormat As String
     Private _looks() As Reporting.GroupSequentialModule.LookType
     Private _interactionFactors() As Reporting.Factors.FactorType

@@ -505,8 +505,8 @@ Namespace ZENDEZO
                     _secondFactors(_decisionCode).Varin = SpecParser.ParseSingleIndex(0, _allFactors(_decisionCode).Var.VarNo.ToString())
                 Next
 
-                _columnSpacing = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
-                FactorSpec = _columnSpacing.ToString()
+                _factorVarNo = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
+                FactorSpec = _factorVarNo.ToString()
                 FactorCount = 1
                 Call ProcDataHelpers.InitializeFactors(FactorSpec, 0, 0, FactorCount, _displayFactors)
                 ' Exactly one factor must resolve from this spec; otherwise the run stops.

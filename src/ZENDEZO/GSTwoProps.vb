@@ -87,7 +87,7 @@ Partial Public NotInheritable Class GSTwoProps
         Private _tolerance As Double
         Private _rowSpacing As Integer
         Private _referenceValue As Reporting.Values.ValueType
-        Private _columnSpacing As Integer
+        Private _factorVarNo As Integer
         Private _layoutName As String
         Private _displayFactors As Reporting.Factors.FactorType()
         Private _dateFormat As String

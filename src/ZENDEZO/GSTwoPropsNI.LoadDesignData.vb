@@ -505,8 +505,8 @@ Namespace ZENDEZO
                     SecondFactors(Anchor).Varin = SpecParser.ParseSingleIndex(0, AllFactors(Anchor).Var.VarNo.ToString())
                 Next
 
-                Index = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
-                responseSpec = Index.ToString()
+                FactorVarNo = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
+                responseSpec = FactorVarNo.ToString()
                 responseCount = 1
                 ProcDataHelpers.InitializeFactors(responseSpec, 0, 0, responseCount, ResponseFactors)
                 ' Exactly one response factor must be parsed.

@@ -93,7 +93,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
     Dim Ratio As Double
     Dim Offset As Integer
     Dim ReferenceValue As Reporting.Values.ValueType
-    Dim Index As Integer
+    Dim FactorVarNo As Integer
     Dim Formula As String
     Dim _looks() As Reporting.GroupSequentialModule.LookType
     Dim ResponseFactors() As Reporting.Factors.FactorType

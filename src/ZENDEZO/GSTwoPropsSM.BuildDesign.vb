@@ -486,8 +486,8 @@ Namespace ZENDEZO
                     PendingFactors(Attempts).Varin = SpecParser.ParseSingleIndex(0, ExtraFactors(Attempts).Var.VarNo.ToString())
                 Next
 
-                CurrentStage = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
-                stageSpec = CurrentStage.ToString()
+                FactorVarNo = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
+                stageSpec = FactorVarNo.ToString()
                 stageFactorCount = 1
                 ProcDataHelpers.InitializeFactors(stageSpec, 0, 0, stageFactorCount, TertiaryFactors)
                 ' The stage spec must resolve to exactly one factor.

@@ -100,7 +100,7 @@ Partial Public NotInheritable Class GSTwoPropsSM
     Private StepSize As Double
     Private LabelOffset As Integer
     Private BetaValue As Reporting.Values.ValueType
-    Private CurrentStage As Integer
+    Private FactorVarNo As Integer
     Private StatusText As String
     Private _looks() As Reporting.GroupSequentialModule.LookType
     Private TertiaryFactors() As Reporting.Factors.FactorType

@@ -550,8 +550,8 @@ Partial Public NotInheritable Class GSTwoSurv
             Deviations(k) = _looks(0).InfoPropsActTime(k) * MaxTime
         Next
 
-        Width = SpecParser.ParseSingleIndex(1, PanelObjects(121).V(0))
-        factorSpec = Width.ToString()
+        FactorVarNo = SpecParser.ParseSingleIndex(1, PanelObjects(121).V(0))
+        factorSpec = FactorVarNo.ToString()
         factorCount = 1
         ProcDataHelpers.InitializeFactors(factorSpec, 0, 0, factorCount, TreatmentFactors)
         ' Exactly one treatment variable must resolve. Zero or several both stop here.

@@ -502,8 +502,8 @@ Partial Public NotInheritable Class GSTwoSurvNI
         Next
 
         ' The time column must resolve to exactly one variable.
-        _rowIndex = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
-        rowSpec = _rowIndex.ToString()
+        _factorVarNo = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
+        rowSpec = _factorVarNo.ToString()
         factorCount = 1
         ProcDataHelpers.InitializeFactors(rowSpec, 0, 0, factorCount, _covariateFactors)
         If factorCount <> 1 Then

@@ -105,7 +105,7 @@ Partial Public NotInheritable Class GSTwoSurvNI
     Private _standardDeviation As Double
     Private _sampleSize As Integer
     Private _thresholdValue As Reporting.Values.ValueType
-    Private _rowIndex As Integer
+    Private _factorVarNo As Integer
     Private _methodName As String
     Private _alpha1 As Double
     Private _alpha2 As Double

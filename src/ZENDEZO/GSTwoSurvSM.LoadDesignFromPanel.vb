@@ -581,8 +581,8 @@ Partial Public NotInheritable Class GSTwoSurvSM
          _yValues(k) = _looks(0).InfoPropsActTime(k) * _timeScale
       Next k
 
-      _lineWidth = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
-      factorSpec = _lineWidth.ToString()
+      _factorVarNo = SpecParser.ParseSingleIndex(1, _panelObjects(121).V(0))
+      factorSpec = _factorVarNo.ToString()
       factorCount = 1
       ProcDataHelpers.InitializeFactors(factorSpec, 0, 0, factorCount, _factorsD)
 

@@ -110,7 +110,7 @@ Partial Public NotInheritable Class GSTwoSurvSM
     Private _stepSize As Double
     Private _groupIndex As Integer
     Private _valueTwo As Reporting.Values.ValueType
-    Private _lineWidth As Integer
+    Private _factorVarNo As Integer
     Private _legendText As String
     Private _boundary1 As Double
     Private _boundary2 As Double

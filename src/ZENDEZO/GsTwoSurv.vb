@@ -92,7 +92,7 @@ Private LabelCount As Integer
 Private Scale As Double
 Private Offset As Integer
 Private SecondaryValue As Global.Reporting.Values.ValueType
-Private Width As Integer
+Private FactorVarNo As Integer
 Private Caption As String
 Private Boundary1 As Double
 Private Boundary2 As Double
