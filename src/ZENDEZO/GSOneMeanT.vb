@@ -127,8 +127,7 @@ Namespace ZENDEZO
 		Private Report As Reporting2.HeType
 
 		''' <summary>
-		''' Sigma is held apart from Variance. This class never derives one from the other, so each
-		''' must be set on its own.
+		''' Sigma is set on its own: this class never derives it from another field.
 		''' </summary>
 		Private Sigma As Double
 
@@ -463,8 +462,7 @@ Namespace ZENDEZO
 		Private FactorLevels() As Factors.FactorType
 
 		''' <summary>
-		''' Variance is held apart from Sigma and StdDev. With Sigma 2, Variance is 4 only if it is
-		''' assigned that value.
+		''' The random seed read from panel item 39, as TextBuilder.CheckVariance and FormatSeed take it.
 		''' </summary>
 		Private RandomSeed As Double
 

@@ -248,7 +248,7 @@ Partial Public NotInheritable Class GSOneMeanZNI
 
     ''' <summary>
     ''' The constructor assigns nothing, so every field starts at its type's default: 0 for the
-    ''' numeric fields, False for IsValid, and Nothing for the strings, arrays and Object fields.
+    ''' numeric fields, False for SeedWasGenerated, and Nothing for the strings, arrays and Object fields.
     ''' Any setup has to happen before the first read.
     ''' </summary>
     Public Sub New()

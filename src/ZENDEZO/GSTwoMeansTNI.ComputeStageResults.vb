@@ -10,7 +10,7 @@ Namespace ZENDEZO
         ''' </summary>
         Private Sub ComputeStageResults(ByVal LookNum As Integer, ByRef curr As Integer)
 
-            ' Per-replicate stop marks, indexed 1..Width: 0 while the replicate is still running,
+            ' Per-replicate stop marks, indexed 1..SimulationCount: 0 while the replicate is still running,
             ' 1 once it has crossed a stopping boundary at an earlier look. They are allocated
             ' only when Count = 0 and are read only when Count is not 1.
             Dim SmplLabel() As Integer, SmplLabel2() As Integer

@@ -7,7 +7,7 @@ Partial Public NotInheritable Class GSTwoMeansTSM
     ''' own set of values, and two open analyses never see each other's data. Because the class is
     ''' NotInheritable, no subclass can add state or reach these fields. No field has an
     ''' initializer, so each starts at its type's default: Double and Integer fields at 0,
-    ''' _isResultAvailable at False, and every String, array and Object field at Nothing. This means
+    ''' _seedWasGenerated at False, and every String, array and Object field at Nothing. This means
     ''' arrays such as _groupOneValues, _boundaryValues, _informationFractions and _looks must be
     ''' assigned before their Length or elements are read, or a NullReferenceException is thrown.
     ''' Likewise, a counter such as _completedLooks or _iterationCount reads 0 until code sets it.

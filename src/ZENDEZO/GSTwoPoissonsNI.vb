@@ -4,7 +4,7 @@ Partial Public NotInheritable Class GSTwoPoissonsNI
 	''' <summary>
 	''' Every field here is Private and per instance, so only code inside this class, in any of its
 	''' Partial files, can change them, and two instances never share state. None has an
-	''' initializer: numbers start at zero, strings and objects at Nothing, and IsEnabled at False.
+	''' initializer: numbers start at zero, strings and objects at Nothing, and SeedWasGenerated at False.
 	''' Code that divides by or loops up to a count before it is set must allow for zero.
 	''' </summary>
 	Private _runningTotal As Double

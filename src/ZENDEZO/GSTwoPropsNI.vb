@@ -250,7 +250,7 @@ Partial Public NotInheritable Class GSTwoPropsNI
     Dim AllFactors() As Reporting.Factors.FactorType
     Dim RandomSeed As Double
     ''' <summary>
-    ''' IsEnabled starts as False until it is assigned.
+    ''' SeedWasGenerated starts as False until it is assigned.
     ''' </summary>
     Dim SeedWasGenerated As Boolean
 
