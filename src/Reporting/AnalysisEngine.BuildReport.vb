@@ -11,10 +11,10 @@ Partial Friend NotInheritable Class AnalysisEngine
 		RecordCount = 0
 		AddHeaderRows()
 
-		For ColumnPos = 1 To ColumnLast
+		For ColumnPos = 1 To ErrorTerm
 
 			' Only columns flagged 1 get a row, but the last column always gets one.
-			If UsedFlags(ColumnPos) = 1 Or ColumnPos = ColumnLast Then
+			If UsedFlags(ColumnPos) = 1 Or ColumnPos = ErrorTerm Then
 				' A fresh buffer per row stops a related name from the previous column carrying
 				' over; slot 0 stays unused.
 				ReDim Buffer(5)
@@ -26,7 +26,7 @@ Partial Friend NotInheritable Class AnalysisEngine
 				End If
 
 				' The last column never looks up a related variable or rewrites its name.
-				If ColumnPos < ColumnLast Then
+				If ColumnPos < ErrorTerm Then
 
 					' A link of zero or less means no related variable, so slot 3 stays empty.
 					If Links(ColumnPos) > 0 Then
@@ -36,7 +36,7 @@ Partial Friend NotInheritable Class AnalysisEngine
 
 				Buffer(1) = Names(ColumnPos, 0)
 
-				If Len(Buffer(1)) = 1 And ColumnPos < ColumnLast Then
+				If Len(Buffer(1)) = 1 And ColumnPos < ErrorTerm Then
 					' The prefix is taken before the late call, so it uses the name as read.
 					Dim prefix As Object = Buffer(1) & StringTable.ReadString(437982)
 					Dim args As Object() = {Buffer(1)}
@@ -47,7 +47,7 @@ Partial Friend NotInheritable Class AnalysisEngine
 					' bounds.
 					Buffer(1) = prefix & VarNames(CInt(code - 64))
 
-				ElseIf InStr(CStr(Buffer(1)), StringTable.ReadString(37525)) = 2 And ColumnPos < ColumnLast Then
+				ElseIf InStr(CStr(Buffer(1)), StringTable.ReadString(37525)) = 2 And ColumnPos < ErrorTerm Then
 					Dim prefix As Object = Buffer(1) & StringTable.ReadString(437982)
 					Dim args As Object() = {Buffer(1)}
 					Dim copyBack As Boolean() = {True}
@@ -56,7 +56,7 @@ Partial Friend NotInheritable Class AnalysisEngine
 					Buffer(1) = prefix & VarNames(CInt(code - 64))
 				End If
 
-				Buffer(2) = Counts(ColumnPos)
+				Buffer(2) = TermDF(ColumnPos)
 				Buffer(4) = Messages(ColumnPos)
 				AutoReportModule.AppendValues(Buffer(1), 0, Buffer(2), 0, Buffer(5), 0, Buffer(3), 0, Buffer(4), 0, HeSetting, "", 0)
 			End If

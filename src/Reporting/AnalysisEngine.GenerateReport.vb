@@ -21,7 +21,7 @@ Partial Friend NotInheritable Class AnalysisEngine
             .TS = .GetFormat(PanelObjects(125).V(0), PrintMode)
         End With
         Format.AlphaTitle = StringTable.ReadString(181898)
-        ListSamples.LoadDefaultSizes(Temp, Marker)
+        ListSamples.LoadDefaultSizes(VarNameMode, ValueLabelMode)
         ReDim ColumnNumbers(0)
         ' ResponseCount receives the number of parsed responses and bounds the main loop, so with no
         ' responses nothing is analysed. ColumnNumbers is reused for the factor list below, so the
@@ -60,26 +60,26 @@ Partial Friend NotInheritable Class AnalysisEngine
             InitializeModel()
             ' A failed step stops the whole run, and the remaining responses are skipped.
             If Len(ErrorMessage) > 0 Then GoTo ErrorFound
-            If Opt4 = 1 Then [Option] = StringTable.ReadString(639277)
+            If TermListOnly = 1 Then ModelString = StringTable.ReadString(639277)
             CollectFixedFactors()
             If Len(ErrorMessage) > 0 Then GoTo ErrorFound
-            PatternTables.BuildTables(Data.ColumnIndex, Tally, Data.StartIndex, ColumnLast, _
-                         Grid, Names, Flat, _
-                         Counts, Variables)
+            PatternTables.BuildTables(Data.ColumnIndex, ExtraFactor, Data.StartIndex, ErrorTerm, _
+                         Grid, Names, FixedFactors, _
+                         TermDF, Variables)
             ' In list-only mode, the term list is stored in panel object 132 and its control, a
-            ' notice is shown, and the loop ends. With Opt4 = 1, the section list and output-view
+            ' notice is shown, and the loop ends. With TermListOnly = 1, the section list and output-view
             ' restore are skipped.
-            If Opt4 = 1 Then
+            If TermListOnly = 1 Then
                 BuildNameList()
-                PanelObjects(132).V(0) = [Option]
-                PatternTables.SetPanelValue(132, [Option], Panel)
+                PanelObjects(132).V(0) = ModelString
+                PatternTables.SetPanelValue(132, ModelString, Panel)
                 MsgBox(ErrorTexts(65))
                 Exit For
             End If
             ParseModelString()
             If Len(ErrorMessage) > 0 Then GoTo ErrorFound
             ChartHelpers.PollForCancel()
-            PatternTables.BuildNames(Data, Variables, ColumnLast, Tally, _
+            PatternTables.BuildNames(Data, Variables, ErrorTerm, ExtraFactor, _
                        Included, Names, Messages, IsRequired, _
                        Grid)
             PrepareData()
@@ -100,7 +100,7 @@ Partial Friend NotInheritable Class AnalysisEngine
                 ChartHelpers.PollForCancel()
                 If TitlesWritten = 0 Then SetTitles()
                 ChartHelpers.PollForCancel()
-                HeSetting.Ptt.Line1b = ProcDataHelpers.GetVarDisplayName(Responses(ResponseIndex), Temp, 0)
+                HeSetting.Ptt.Line1b = ProcDataHelpers.GetVarDisplayName(Responses(ResponseIndex), VarNameMode, 0)
                 ChartHelpers.PollForCancel()
                 If ReportWanted <> 0 Then BuildReport()
                 ChartHelpers.PollForCancel()
@@ -112,17 +112,17 @@ Partial Friend NotInheritable Class AnalysisEngine
                 If EstimatesWanted <> 0 Then WriteEstimates()
                 ChartHelpers.PollForCancel()
                 If PlotsWanted <> 0 Then
-                    ' The captions are appended after the footer entries. For example, with Mark 5
-                    ' and Chain 3, ColSlot is 8 and captions 1–3 go to Headers(6) through
+                    ' The captions are appended after the footer entries. For example, with FooterCount 5
+                    ' and CaptionCount 3, PictureCount is 8 and captions 1–3 go to Headers(6) through
                     ' Headers(8). ReDim Preserve makes a new array, so Footers keeps its size.
-                    ColSlot = Mark + Chain
+                    PictureCount = FooterCount + CaptionCount
                     Headers = Footers
-                    ReDim Preserve Headers(ColSlot)
-                    For j As Integer = 1 To Chain
-                        Headers(Mark + j) = Captions(j)
+                    ReDim Preserve Headers(PictureCount)
+                    For j As Integer = 1 To CaptionCount
+                        Headers(FooterCount + j) = Captions(j)
                     Next j
                     HeSetting.FirstSectionTitle = 1
-                    AutoReportModule.SyncState(ColSlot, ErrorTexts(77), 77, 76, 9, _
+                    AutoReportModule.SyncState(PictureCount, ErrorTexts(77), 77, 76, 9, _
                                   Headers, Offset2, ErrorTexts, Rulers, _
                                   Sections, HeSetting)
                 End If
@@ -136,12 +136,12 @@ Partial Friend NotInheritable Class AnalysisEngine
                 GlobalSettings.CurrentSheetFormat.Anchored = 0
             End If
             Next ResponseIndex
-        If Opt4 = 0 Then
+        If TermListOnly = 0 Then
             AutoReportModule.ReadSectionList(0, Offset2, Sections, ErrorTexts)
             Panel.BuildProcSettingsReport(1, HeSetting)
         End If
 ErrLabel:
-        If Opt4 = 0 Then AutoReportModule.RestoreOutputView(True)
+        If TermListOnly = 0 Then AutoReportModule.RestoreOutputView(True)
         System.Windows.Forms.Cursor.Current = Cursors.Default
         Exit Sub
 Fatal:
@@ -151,7 +151,7 @@ Fatal:
 ErrorFound:
         System.Windows.Forms.Cursor.Current = Cursors.Default
         SeriesModule.ShowFatalMessage(ErrorMessage)
-        If Opt4 = 0 Then AutoReportModule.RestoreOutputView(True)
+        If TermListOnly = 0 Then AutoReportModule.RestoreOutputView(True)
     End Sub
 
 

@@ -28,16 +28,16 @@ Partial Friend NotInheritable Class AnalysisEngine
             ' -1.
             If Variables(ColumnPos).Fixed Then IsUnfixed = False
         Next ColumnPos
-        AxisType = PanelObjects(131).V(0)
+        ModelChoice = PanelObjects(131).V(0)
         ' In ParseModelString the 639277 text selects every column, and in the digit cases its
         ' first character is read as a number.
-        Select Case AxisType
+        Select Case ModelChoice
             Case 0
-                [Option] = StringTable.ReadString(639277)
+                ModelString = StringTable.ReadString(639277)
             Case 1,2,3,4
-                [Option] = Strings.Format(AxisType, "") & StringTable.ReadString(829458)
+                ModelString = Strings.Format(ModelChoice, "") & StringTable.ReadString(829458)
             Case Else
-                [Option] = PanelObjects(132).V(0)
+                ModelString = PanelObjects(132).V(0)
         End Select
         PrintMode = PanelObjects(74).V(0)
         ' A panel value of 1 gives print mode 0, and any other value gives 2.
@@ -54,73 +54,73 @@ Partial Friend NotInheritable Class AnalysisEngine
         PlotBuilder.VertAxisScaling = PanelObjects(128).V(0)
         ReportWanted = PanelObjects(77).V(0)
         PlotsWanted = PanelObjects(81).V(0)
-        Opt3 = PanelObjects(93).V(0)
-        ShowDebug = PanelObjects(78).V(0)
-        ShowNotes = PanelObjects(110).V(0)
+        ShrinkYAxis = PanelObjects(93).V(0)
+        TableWanted = PanelObjects(78).V(0)
+        PowerWanted = PanelObjects(110).V(0)
         EstimatesWanted = PanelObjects(80).V(0)
         PlotBuilder.ConnectPoints = PanelObjects(129).V(0)
-        Opt4 = PanelObjects(133).V(0)
+        TermListOnly = PanelObjects(133).V(0)
         TotalRows = ProcDataHelpers.GetNonEmptyRowCount()
         FirstObs = 1
         ObsCount = TotalRows
-        Threshold = SpecialFunctions.ToDouble2(PanelObjects(73).V(0))
-        TitleText = ListSamples.FormatNumberValue(Threshold, Format.AlphaTitle)
+        Alpha = SpecialFunctions.ToDouble2(PanelObjects(73).V(0))
+        AlphaText = ListSamples.FormatNumberValue(Alpha, Format.AlphaTitle)
     End Sub
 
     Private Sub CollectFixedFactors()
         ' The extra term goes one slot past the last factor. It is always marked fixed and
-        ' appended, so Flat holds at most three entries at indexes 1 to 3.
-        Tally = Data.ColumnIndex + 1
-        ReDim Flat(3)
-        GroupCount = 0
+        ' appended, so FixedFactors holds at most three entries at indexes 1 to 3.
+        ExtraFactor = Data.ColumnIndex + 1
+        ReDim FixedFactors(3)
+        FixedFactorCount = 0
         For ColumnPos = 1 To Data.ColumnIndex
             If Variables(ColumnPos).Fixed = -1 Then
-                GroupCount = GroupCount + 1
-                If GroupCount <= UBound(Flat) Then Flat(GroupCount) = ColumnPos
+                FixedFactorCount = FixedFactorCount + 1
+                If FixedFactorCount <= UBound(FixedFactors) Then FixedFactors(FixedFactorCount) = ColumnPos
             End If
         Next
         ' Fixed factors cannot be combined with a row variable.
-        If GroupCount > 0 And Data.RowIndex > 0 Then
+        If FixedFactorCount > 0 And Data.RowIndex > 0 Then
             ErrorMessage = ErrorTexts(74)
             Exit Sub
         End If
-        If GroupCount > 2 Then
+        If FixedFactorCount > 2 Then
             ErrorMessage = ErrorTexts(68)
             Exit Sub
         End If
-        Variables(Tally).Fixed = -1
-        GroupCount = GroupCount + 1
-        Flat(GroupCount) = Tally
+        Variables(ExtraFactor).Fixed = -1
+        FixedFactorCount = FixedFactorCount + 1
+        FixedFactors(FixedFactorCount) = ExtraFactor
     End Sub
 
     Private Sub BuildNameList()
-        [Option] = ""
+        ModelString = ""
         For [Loop] = 1 To Data.StartIndex
             Remark = Names([Loop], 0)
             If [Loop] < Data.StartIndex Then Remark = Remark & StringTable.ReadString(393449)
-            [Option] = [Option] & Remark
+            ModelString = ModelString & Remark
         Next
     End Sub
 
     Private Sub ParseModelString()
-        NoteCount = 0
-        ListSamples.RemoveAllOccurrences([Option], StringTable.ReadString(50523))
-        [Option] = UCase([Option])
-        WordLength = Len([Option])
-        If [Option] <= StringTable.ReadString(50523) Then
+        IncludedCount = 0
+        ListSamples.RemoveAllOccurrences(ModelString, StringTable.ReadString(50523))
+        ModelString = UCase(ModelString)
+        WordLength = Len(ModelString)
+        If ModelString <= StringTable.ReadString(50523) Then
             ErrorMessage = ErrorTexts(69)
             Exit Sub
         Else
             ' ReDim without Preserve clears every flag left by an earlier parse.
-            ReDim Included(ColumnLast)
-            Select Case [Option]
+            ReDim Included(ErrorTerm)
+            Select Case ModelString
                 Case StringTable.ReadString(639277)
-                    For ColumnPos = 1 To ColumnLast
+                    For ColumnPos = 1 To ErrorTerm
                         Included(ColumnPos) = 1
                     Next ColumnPos
-                    NoteCount = ColumnLast
+                    IncludedCount = ErrorTerm
                 Case StringTable.ReadString(921160),StringTable.ReadString(921169),StringTable.ReadString(921178),StringTable.ReadString(921187)
-                    Dim firstChar = Mid([Option], 1, 1)
+                    Dim firstChar = Mid(ModelString, 1, 1)
                     ' Pos is the longest name kept. Names containing the 37525 text are allowed
                     ' two more characters, so with Pos = 2 a plain name of length 2 or a marked
                     ' name of length 4 is included.
@@ -129,45 +129,45 @@ Partial Friend NotInheritable Class AnalysisEngine
                         If InStr(Names(ColumnPos, 0), StringTable.ReadString(37525)) = 0 Then
                             If Len(Names(ColumnPos, 0)) <= Pos Then
                                 Included(ColumnPos) = 1
-                                NoteCount = NoteCount + 1
+                                IncludedCount = IncludedCount + 1
                             End If
                         Else
                             If Len(Names(ColumnPos, 0)) <= Pos + 2 Then
                                 Included(ColumnPos) = 1
-                                NoteCount = NoteCount + 1
+                                IncludedCount = IncludedCount + 1
                             End If
                         End If
                     Next ColumnPos
                     ' The last column is always included and counted, whatever the length limit
                     ' keeps.
-                    NoteCount = NoteCount + 1
-                    Included(ColumnLast) = 1
+                    IncludedCount = IncludedCount + 1
+                    Included(ErrorTerm) = 1
                     'So if a=alpha and alpha has length 1 or 3,
                 Case Else
                     'then just returns the variable names themselves in Alpha.  This lets you say alpha=abcd to get each
                     'individually, but doesn't easily let you say x1 = abcd. But, Since the case where the second letter is _ will not occur
                     'in standard varlist, you can say only x_1 is omitted, x1 gets included.
                     Word = ""
-                    NoteCount = 0
+                    IncludedCount = 0
                     For ColumnPos = 1 To WordLength
-                        CurrentToken = Mid([Option], ColumnPos, 1)
+                        CurrentToken = Mid(ModelString, ColumnPos, 1)
                         If CurrentToken <> StringTable.ReadString(393449) Then Word = Word & CurrentToken
                         ' The last character also ends a token, so a trailing word is checked
                         ' without a final separator.
                         If CurrentToken = StringTable.ReadString(393449) Or ColumnPos = WordLength Then
                             'evaluates everytime a space is found.
-                            For CharIndex = 1 To ColumnLast
+                            For CharIndex = 1 To ErrorTerm
                                 If Word = Names(CharIndex, 0) Then
                                      'if substring in between 2 spaces is a variable.
                                     Included(CharIndex) = 1 'splits subsript into different terms.
-                                    CharIndex = ColumnLast + 10
+                                    CharIndex = ErrorTerm + 10
                                     Word = ""
-                                    NoteCount = NoteCount + 1
+                                    IncludedCount = IncludedCount + 1
                                 End If
                             Next
-                            ' A match sets CharIndex to ColumnLast + 10, and Next then leaves it
-                            ' at ColumnLast + 11; no match leaves ColumnLast + 1. This test tells
-                            ' the two apart only while ColumnLast is below StartIndex + 3 and at
+                            ' A match sets CharIndex to ErrorTerm + 10, and Next then leaves it
+                            ' at ErrorTerm + 11; no match leaves ErrorTerm + 1. This test tells
+                            ' the two apart only while ErrorTerm is below StartIndex + 3 and at
                             ' least StartIndex - 7. Word is cleared only on a match, so the
                             ' message shows the unmatched word.
                             If CharIndex < Data.StartIndex + 4 Then
@@ -176,7 +176,7 @@ Partial Friend NotInheritable Class AnalysisEngine
                             End If
                         End If
                     Next
-                    Included(ColumnLast) = 1 'the new last item in subscript is always an in.
+                    Included(ErrorTerm) = 1 'the new last item in subscript is always an in.
             End Select
         End If
         ' These are class fields, so they are cleared to keep the next parse from inheriting them.
@@ -191,12 +191,12 @@ Partial Friend NotInheritable Class AnalysisEngine
     End Sub
 
     Private Sub ComputeResultIndices()
-        ReDim Links(ColumnLast)
+        ReDim Links(ErrorTerm)
         ' Only terms flagged 1 are passed to ResolveLabel. The other Links entries keep the zero
         ' from the ReDim.
         For ColumnPos = 1 To Data.StartIndex
             If UsedFlags(ColumnPos) = 1 Then
-                PatternTables.ResolveLabel(ColumnPos, ColumnLast, Messages, Names, Links(ColumnPos), Heading)
+                PatternTables.ResolveLabel(ColumnPos, ErrorTerm, Messages, Names, Links(ColumnPos), Heading)
             End If
         Next ColumnPos
     End Sub

@@ -34,7 +34,7 @@ Namespace Reporting
             MaxVarNo = 0
             ReDim VarNames(VarCount)
             For ColumnPos = 1 To VarCount
-                VarNames(ColumnPos) = Trim(ProcDataHelpers.FormatValueLabel(Temp, 0.0, 0, CellValues(ColumnPos).VarNo))
+                VarNames(ColumnPos) = Trim(ProcDataHelpers.FormatValueLabel(VarNameMode, 0.0, 0, CellValues(ColumnPos).VarNo))
                 If MaxVarNo < CellValues(ColumnPos).VarNo Then MaxVarNo = CellValues(ColumnPos).VarNo
             Next
             ReDim Values(MaxVarNo)
@@ -173,7 +173,7 @@ Namespace Reporting
             StyleMapper.AppendLine(Panel.RichTextBox_Notes, StringTable.ReadString(921203))
             For [Loop] = 1 To Data.TermCount
                 ' Terms containing the ReadString(37525) marker are not parsed and keep whatever
-                ' Counts already holds.
+                ' TermDF already holds.
                 If InStr(Names([Loop], 0), StringTable.ReadString(37525)) = 0 Then
                     RowStart = Len(Names([Loop], 0))
                     K = 0
@@ -196,10 +196,10 @@ Namespace Reporting
                         End Select
                     Loop Until K = RowStart
 
-                    Counts([Loop]) = ColLevel
+                    TermDF([Loop]) = ColLevel
                 End If
                 ' Negative counts are clamped to zero, whether parsed or carried over.
-                If Counts([Loop]) < 0 Then Counts([Loop]) = 0
+                If TermDF([Loop]) < 0 Then TermDF([Loop]) = 0
             Next
         End Sub
     End Class

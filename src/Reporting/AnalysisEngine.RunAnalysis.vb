@@ -7,8 +7,8 @@ Namespace Reporting
 
             StyleMapper.AppendLine(Panel.RichTextBox_Notes, StringTable.ReadString(920637))
 
-            SumOfLevels = 0
-            ReDim UsedFlags(ColumnLast)
+            TermColumnCount = 0
+            ReDim UsedFlags(ErrorTerm)
             For [Loop] = 1 To Data.TermCount
                 ' The original inclusion is kept here before marked terms are cleared. Later,
                 ' terms with UsedFlags 1 but Included not 1 are the ones given a cell-mean sum of
@@ -18,7 +18,7 @@ Namespace Reporting
                     If InStr(Names([Loop], 0), StringTable.ReadString(37525)) > 0 Then
                         Included([Loop]) = 0
                     Else
-                        SumOfLevels = SumOfLevels + Counts([Loop])
+                        TermColumnCount = TermColumnCount + TermDF([Loop])
                     End If
                 End If
             Next
@@ -26,11 +26,11 @@ Namespace Reporting
 
             ' The last column is never a design term but is flagged as used. The cell-mean section
             ' then starts it from the total sum of squares and removes every contained term.
-            Included(ColumnLast) = 0
-            UsedFlags(ColumnLast) = 1
+            Included(ErrorTerm) = 0
+            UsedFlags(ErrorTerm) = 1
             ' The vector layout is covariates, then term columns, then one response column. For
             ' example, 2 covariates and terms of 2 and 4 columns give N = 1 + 6 + 2 = 9.
-            N = 1 + SumOfLevels + Data.CovariateCount
+            N = 1 + TermColumnCount + Data.CovariateCount
             ComputeResultIndices()
             ChartHelpers.PollForCancel()
 
@@ -88,7 +88,7 @@ Namespace Reporting
                     For [Loop] = 1 To Data.TermCount
                         If Included([Loop]) = 1 Then
                             WordLength = Len(Names([Loop], 0))
-                            ColLevel = Counts([Loop])
+                            ColLevel = TermDF([Loop])
                             For ColumnPos = 1 To ColLevel
                                 Position = Position + 1
                                 Term = 1.0
@@ -176,7 +176,7 @@ Namespace Reporting
                         For [Loop] = 1 To Data.TermCount
                             If Included([Loop]) = 1 Then
                                 WordLength = Len(Names([Loop], 0))
-                                ColLevel = Counts([Loop])
+                                ColLevel = TermDF([Loop])
                                 For ColumnPos = 1 To ColLevel
                                     Position = Position + 1
                                     Term = 1.0
@@ -234,7 +234,7 @@ Namespace Reporting
             For [Loop] = 1 To Data.TermCount
                 If Included([Loop]) = 1 Then
                     StartRow2 = Counter + 1
-                    Counter = Counter + Counts([Loop])
+                    Counter = Counter + TermDF([Loop])
                     For RowIndex = StartRow2 To Counter
                         MatrixRoutines.PivotTableau(RowIndex, N, MatrixB, Flags2)
                     Next
@@ -242,9 +242,9 @@ Namespace Reporting
             Next
 
             MatrixPrintHelpers.CopyRowsThresholded(1, NumRows, 1, NumCols, MatrixB, MatrixC, 1)
-            ReDim Residuals(ColumnLast)
+            ReDim TermSS(ErrorTerm)
             ReDim Coefficients(Data.CovariateCount)
-            Residuals(NoteCount) = MatrixB(RowFinal, ColFinal)
+            TermSS(IncludedCount) = MatrixB(RowFinal, ColFinal)
 
             Counter = 0
             [Step] = 0
@@ -286,21 +286,21 @@ Namespace Reporting
                         Next
                     End If
                     StartRow2 = Counter + 1
-                    Counter = StartRow2 + Counts(Cursor) - 1
+                    Counter = StartRow2 + TermDF(Cursor) - 1
                     For RowIndex = StartRow2 To Counter
                         MatrixRoutines.PivotTableau(RowIndex, N, MatrixB, Flags2)
                     Next
-                    Residuals(Cursor) = Math.Abs(MatrixB(RowFinal, ColFinal) - MatrixC(RowFinal, ColFinal))
+                    TermSS(Cursor) = Math.Abs(MatrixB(RowFinal, ColFinal) - MatrixC(RowFinal, ColFinal))
                     ' Differences below ChartScale are treated as rounding and reported as zero.
                     ' The same rule applies to the subtractions further down.
-                    If Residuals(Cursor) < GlobalSettings.ChartScale Then
-                        Residuals(Cursor) = 0.0
+                    If TermSS(Cursor) < GlobalSettings.ChartScale Then
+                        TermSS(Cursor) = 0.0
                     End If
                 End If
             Next
 
-            If GroupCount > 1 Then
-                For Cursor = 1 To ColumnLast
+            If FixedFactorCount > 1 Then
+                For Cursor = 1 To ErrorTerm
                     If UsedFlags(Cursor) = 1 Then
                         If Included(Cursor) <> 1 Then
                             StyleMapper.AppendLine(Panel.RichTextBox_Notes, StringTable.ReadString(920971) & Cursor)
@@ -350,7 +350,7 @@ Namespace Reporting
                                 ' cells minus one. For example, 6 cells with 5 filled gives 4.
                                 ' With no filled cells the count stays -1, SumSquares stays 0, and
                                 ' the count is clamped to 0 further down.
-                                Counts(Cursor) = -1
+                                TermDF(Cursor) = -1
                                 TotalSum = 0.0
                                 NonZeroCount = 0
                                 WeightedSum = 0.0
@@ -358,7 +358,7 @@ Namespace Reporting
                                     If CellCounts(LevelIdx) > 0 Then
                                         NonZeroCount = NonZeroCount + CellCounts(LevelIdx)
                                         TotalSum += Stats.ColumnSums(LevelIdx)
-                                        Counts(Cursor) = Counts(Cursor) + 1
+                                        TermDF(Cursor) = TermDF(Cursor) + 1
                                     End If
                                 Next
                                 If NonZeroCount > 0 Then
@@ -370,15 +370,15 @@ Namespace Reporting
                                         SumSquares = SumSquares + CellCounts(LevelIdx) * SpecialFunctions.AddValues(Stats.ColumnSums(LevelIdx) / CellCounts(LevelIdx), -Mean) ^ 2
                                     End If
                                 Next
-                                Residuals(Cursor) = 0.0
-                                If Counts(Cursor) > 0 Then
-                                    Residuals(Cursor) = SumSquares
+                                TermSS(Cursor) = 0.0
+                                If TermDF(Cursor) > 0 Then
+                                    TermSS(Cursor) = SumSquares
                                 End If
                             Else
                                 ' For the last column this is the unpivoted, centred total of the
                                 ' response. Subtracting each contained term below leaves the error
                                 ' value.
-                                Residuals(Cursor) = Matrix(RowFinal, ColFinal)
+                                TermSS(Cursor) = Matrix(RowFinal, ColFinal)
                             End If
 
                             ' The flags are cleared to match the unpivoted copy taken from Matrix
@@ -407,7 +407,7 @@ Namespace Reporting
                                         ' value.
                                         If Included([Loop]) = 1 Then
                                             StartRow2 = Counter + 1
-                                            Counter = StartRow2 + Counts([Loop]) - 1
+                                            Counter = StartRow2 + TermDF([Loop]) - 1
                                             For RowIndex = StartRow2 To Counter
                                                 MatrixRoutines.PivotTableau(RowIndex, N, MatrixB, Flags2)
                                             Next
@@ -417,12 +417,12 @@ Namespace Reporting
                                                 Difference = 0.0
                                             End If
                                         Else
-                                            Difference = Residuals([Loop])
+                                            Difference = TermSS([Loop])
                                         End If
-                                        Counts(Cursor) = Counts(Cursor) - Counts([Loop])
-                                        Residuals(Cursor) = Residuals(Cursor) - Difference
-                                        If Residuals(Cursor) < GlobalSettings.ChartScale Then
-                                            Residuals(Cursor) = 0.0
+                                        TermDF(Cursor) = TermDF(Cursor) - TermDF([Loop])
+                                        TermSS(Cursor) = TermSS(Cursor) - Difference
+                                        If TermSS(Cursor) < GlobalSettings.ChartScale Then
+                                            TermSS(Cursor) = 0.0
                                         End If
                                     Else
                                         ' Terms that are not contained still advance Counter past
@@ -431,14 +431,14 @@ Namespace Reporting
                                         Difference = 0.0
                                         If Included([Loop]) = 1 Then
                                             StartRow2 = Counter + 1
-                                            Counter = StartRow2 + Counts([Loop]) - 1
+                                            Counter = StartRow2 + TermDF([Loop]) - 1
                                         End If
                                     End If
                                 End If
                             Next
                         End If
-                        If Counts(Cursor) < 0 Then
-                            Counts(Cursor) = 0
+                        If TermDF(Cursor) < 0 Then
+                            TermDF(Cursor) = 0
                         End If
                     End If
                 Next
@@ -448,36 +448,36 @@ Namespace Reporting
             ' The error degrees of freedom are the rows used minus one minus every used term's
             ' degrees of freedom. Covariates are taken off afterwards. Example: 30 rows, terms of
             ' 2 and 3 degrees and 1 covariate give 29 - 5 = 24, then 23.
-            Counts(ColumnLast) = Data.RowsUsed - 1
+            TermDF(ErrorTerm) = Data.RowsUsed - 1
             For [Loop] = 1 To Data.TermCount
                 If UsedFlags([Loop]) > 0 Then
-                    Counts(ColumnLast) = Counts(ColumnLast) - Counts([Loop])
+                    TermDF(ErrorTerm) = TermDF(ErrorTerm) - TermDF([Loop])
                 End If
             Next
             ChartHelpers.PollForCancel()
 
-            If Residuals(ColumnLast) < 0.0 Then
-                Residuals(ColumnLast) = 0.0
+            If TermSS(ErrorTerm) < 0.0 Then
+                TermSS(ErrorTerm) = 0.0
             End If
 
-            For [Loop] = 1 To ColumnLast
+            For [Loop] = 1 To ErrorTerm
                 ' A term with zero degrees of freedom has its sum of squares forced to zero. Any
                 ' negative count stops the analysis with an error.
-                If Counts([Loop]) = 0 Then
-                    Residuals([Loop]) = 0.0
-                ElseIf Counts([Loop]) < 0 Then
+                If TermDF([Loop]) = 0 Then
+                    TermSS([Loop]) = 0.0
+                ElseIf TermDF([Loop]) < 0 Then
                     ErrorMessage = ErrorTexts(67)
                     Return
                 End If
             Next
 
-            Counts(ColumnLast) = Counts(ColumnLast) - Data.CovariateCount
-            Data.ErrorDF = Counts(ColumnLast)
+            TermDF(ErrorTerm) = TermDF(ErrorTerm) - Data.CovariateCount
+            Data.ErrorDF = TermDF(ErrorTerm)
 
             ' With more than one group the result is the error value from the cell-mean section.
             ' Otherwise it is the fully pivoted response corner.
-            If GroupCount > 1 Then
-                ErrorSS = Residuals(ColumnLast)
+            If FixedFactorCount > 1 Then
+                ErrorSS = TermSS(ErrorTerm)
             Else
                 ErrorSS = MatrixC(RowFinal, ColFinal)
             End If

@@ -128,7 +128,7 @@ Namespace Reporting
 
         Private Sub ExpandCoefficients()
             ' Vector is filled in the same order as adjustedMeans: the Data.RowIndex covariate
-            ' columns first, then each included term's Counts columns. Any change in order breaks
+            ' columns first, then each included term's TermDF columns. Any change in order breaks
             ' the products at 148.
             Position = 0
             For ColumnPos = 1 To Data.RowIndex
@@ -138,7 +138,7 @@ Namespace Reporting
             For [Loop] = 1 To Data.StartIndex
                 If Included([Loop]) = 1 Then
                     WordLength = Len(Names([Loop], 0))
-                    ColLevel = Counts([Loop])
+                    ColLevel = TermDF([Loop])
                     For ColumnPos = 1 To ColLevel
                         Position = Position + 1
                         Term = 1.0#
@@ -180,8 +180,8 @@ Namespace Reporting
             With Panel
                 StyleMapper.AppendLine(.RichTextBox_Notes, StringTable.ReadString(921127))
             End With
-            Mark = 0
-            Chain = 0
+            FooterCount = 0
+            CaptionCount = 0
             ' Terms of one letter get one panel. Two-letter terms are plotted only when more than
             ' one factor exists. Longer terms are never plotted.
             If Data.ColumnIndex > 1 Then
@@ -190,7 +190,7 @@ Namespace Reporting
                 ColumnNo = 1
             End If
             ' Allow the graphic displayed to depend on the choice.
-            If Opt3 <> 0 Then
+            If ShrinkYAxis <> 0 Then
                 'Allows the Y-axis to shrink when this is computed.
                 BoxPlotInput.YMinMax.Init = 1 'INIT YMIN & YMAX
                 ' Starting near the Double limits makes the first group's value replace both

@@ -42,13 +42,13 @@ Partial Friend NotInheritable Class AnalysisEngine
 	Private Heading As String 'Filter
     Private CurrentToken As String
     Private Remark As String 'Box-Cox
-    Private TitleText As String 'Box-Cox Report
-    Private Threshold As Double 'Omega Value.
+    Private AlphaText As String 'The significance level formatted for the footnotes.
+    Private Alpha As Double 'Significance level (panel object 73).
 
     Private TotalRows As Integer 'Line Color (used for outliers and residual line).
     Private PrintMode As Integer 'Interval Line Color.
 	'---------------------------------------------
-    Private AxisType As Integer 'Highlight
+    Private ModelChoice As Integer 'Panel object 131: 0=all terms, 1-4=terms up to that many factors, else the typed model.
     Private Footer As String
     Private Note As String
     Private Index As Integer 'Highlight
@@ -105,7 +105,7 @@ Partial Friend NotInheritable Class AnalysisEngine
 
 	'Legend Tab
     Private LastValue As Double 'Legend Variables
-    Private GroupCount As Integer 'Show Legend:  0=Legend Off. 1=Legend On.
+    Private FixedFactorCount As Integer 'Number of fixed factors, the extra factor included.
     Private Difference As Double 'Omega Values and Alphas
     Private WordLen As Integer 'Alphas.
     Private FoundFlag As Integer
@@ -132,7 +132,7 @@ Partial Friend NotInheritable Class AnalysisEngine
 	''' write it as [Step] to use the field.
 	''' </summary>
 	Private [Step] As Integer 'A Counter.
-    Private NoteCount As Integer 'Levels Cannot Be Counted.
+    Private IncludedCount As Integer 'Number of terms the model string includes.
     Private RowIndex As Integer 'Levels Cannot Be Counted.
     Private StartRow2 As Integer 'Levels Cannot Be Counted.
 	''' <summary>
@@ -176,32 +176,32 @@ Partial Friend NotInheritable Class AnalysisEngine
     ''' them.
     ''' </summary>
     Private [Loop] As Integer 'Zero Variance X Elimination Count
-	Private SumOfLevels As Integer 'The Regression Report Java Code Number
+	Private TermColumnCount As Integer 'Design columns of the included terms (sum of their TermDF).
 	Private Offset2 As Integer 'The Listing Report Java Code Number
-	Private ColSlot As Integer 'Grouping Variable (0=NO,1-3=YES
-	Private Mark As Integer 'Group Variable Column Number
-	Private Chain As Integer 'Last Group Increment Flag
+	Private PictureCount As Integer 'Number of plot entries in Headers.
+	Private FooterCount As Integer 'Number of Footers entries ahead of the captions.
+	Private CaptionCount As Integer 'Number of Captions entries.
     Private ErrorMeanSquare As Double 'Error mean square: ErrorSS over the error degrees of freedom.
     Private ErrorSS As Double 'Error sum of squares.
     Private ReportWanted As Integer 'Panel object 77: nonzero writes the report.
     Private PlotsWanted As Integer 'Panel object 81: nonzero makes the plots.
     Private EstimatesWanted As Integer 'Panel object 80: nonzero writes the estimates.
-	Private ColumnLast As Integer 'Outlier X Line Width
-	Private Tally As Integer 'Line Width
-    Private Opt4 As Integer 'Counter
+	Private ErrorTerm As Integer 'Index of the error row, one past the last term.
+	Private ExtraFactor As Integer 'Number of the extra fixed factor, one past the last factor.
+    Private TermListOnly As Integer 'Panel object 133: 1 lists the terms instead of running.
 	''' <summary>
 	''' The brackets are needed because Option is a Visual Basic keyword; uses of the field must
 	''' keep them.
 	''' </summary>
-	Private [Option] As String 'Exact Input Row
+	Private ModelString As String 'The model's term list.
 	Private ResponseIndex As Integer 'Y Increment for the Laak Matrix Row
 	Private TitlesWritten As Integer '1 once SetTitles has set the report titles.
 	'(Y is progressed only for those variables actually used in the equation, those above it are skipped).
     Private ColumnPos As Integer '0=X is GOOD, 7=X is BAD due to zero variance
     Private ResponseCount As Integer 'Number of response variables parsed from panel object 1
-    Private Marker As Integer
-    Private Temp As Integer
-    Private ShowDebug As Integer
+    Private ValueLabelMode As Integer
+    Private VarNameMode As Integer
+    Private TableWanted As Integer
 
 	'Objects
     Private HeSetting As Reporting2.HeType
@@ -237,7 +237,7 @@ Partial Friend NotInheritable Class AnalysisEngine
     Private Levels2() As Integer '(Vector First)
     Private Mapping() As Integer 'An index vector (indexes the esimable columns of X)
     Private Reverse() As Integer 'A column index vector
-    Private Flat() As Integer 'For the Types of Variables
+    Private FixedFactors() As Integer 'Numbers of the fixed factors.
     Private CharCodes() As Integer 'Finds the first non-zero column of X for the selected row. Used when W(ROW) = 0.
     Private Exponents() As Integer ':Used to Store the Unscaled Matrix's for Descriptive Stat's
     Private Links() As Integer '(For Storing the Format that Each X Elements has Coming in.
@@ -255,7 +255,7 @@ Partial Friend NotInheritable Class AnalysisEngine
     Private Grid(,) As Integer 'Indexes the entire design matrix
     Private Exponents2() As Integer 'Returns indexes of the best mrx0 possible indexes
     Private Shape() As Integer 'A Variable Name Record
-    Private Counts() As Integer 'Skip code array.
+    Private TermDF() As Integer 'Degrees of freedom (design columns) of each term.
     Private Degrees() As Integer
     Private Cells(,) As Object 'Holds the Output Values to be Printed.
     Private Messages() As String 'Holds the Formats to be used when Printing
@@ -264,7 +264,7 @@ Partial Friend NotInheritable Class AnalysisEngine
     Private ColumnValues() As Object 'Used to Store the LABEL Column from the Insert Variable.
     Private Stdev() As Double
     Private Order() As Integer
-    Private Residuals() As Double
+    Private TermSS() As Double
     Private ErrorTexts() As String
     Private Plots() As LegendStructures.ScatterPlotType
     ''' <summary>
@@ -300,7 +300,7 @@ Partial Friend NotInheritable Class AnalysisEngine
 	Private ExtraCount As Integer
     Private PrintCount As Integer
     Private BoxPlotInput As LegendDrawing.BoxPlotInStructure
-	Private Opt3 As Integer
+	Private ShrinkYAxis As Integer
     ''' <summary>
     ''' A Boolean field starts as False in each new instance.
     ''' </summary>
@@ -310,7 +310,7 @@ Partial Friend NotInheritable Class AnalysisEngine
     ''' function has to be called as Strings.Format here.
     ''' </summary>
     Private Format As Reporting2.DecimalFormatType
-    Private ShowNotes As Integer
+    Private PowerWanted As Integer
 #End Region
 End Class
 End Namespace
