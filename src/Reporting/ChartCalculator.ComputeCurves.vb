@@ -12,10 +12,10 @@ Namespace Reporting
                 ' Only a flag value of 1 counts as selected. Terms with the marker in their label
                 ' are dropped from the regression and add no columns.
                 If _includeFlags(RelationIndex) = 1 Then
-                    If InStr(_labelGrid(RelationIndex, 0), StringTable.ReadString(37525)) > 0 Then
+                    If InStr(TermNames(RelationIndex, 0), StringTable.ReadString(37525)) > 0 Then
                         _includeFlags(RelationIndex) = 0
                     Else
-                        _selectedTotal = _selectedTotal + _labelLengths(RelationIndex)
+                        _selectedTotal = _selectedTotal + TermDF(RelationIndex)
                     End If
                 End If
             Next
@@ -93,7 +93,7 @@ Namespace Reporting
             Bold = 1
             Glow = 1
             Shadow = 1
-            For Italic = Margin To Span
+            For Italic = FirstObs To ObsCount
                 ' A note and a cancel check every 50 rows keep long runs responsive.
                 If Italic Mod 50 = 0 Then
                     StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, StringTable.ReadString(920710) & Italic)
@@ -153,8 +153,8 @@ Namespace Reporting
                     Gap = 0
                     For RelationIndex = 1 To AxisSetup.TermCount
                         If _includeFlags(RelationIndex) = 1 Then
-                            Cursor = Len(_labelGrid(RelationIndex, 0))
-                            Phase = _labelLengths(RelationIndex)
+                            Cursor = Len(TermNames(RelationIndex, 0))
+                            Phase = TermDF(RelationIndex)
                             For Brightness = 1 To Phase
                                 Gap = Gap + 1
                                 Product = 1
@@ -167,7 +167,7 @@ Namespace Reporting
                                     ' Each letter of a term label names a factor by its character
                                     ' code minus 64, so "A" is factor 1 and "AC" is the
                                     ' interaction of factors 1 and 3.
-                                    LetterIndex = Asc(Mid(_labelGrid(RelationIndex, 0), InnerIndex, 1)) - 64
+                                    LetterIndex = Asc(Mid(TermNames(RelationIndex, 0), InnerIndex, 1)) - 64
                                     Marker = FactorBase(LetterIndex) - 1
                                     Residue = Brush Mod Marker
                                     ' Effect coding: the last level scores -1, the level matching
@@ -192,7 +192,7 @@ Namespace Reporting
                     Gap = Gap + 1
                     ' The last column is the response, kept in LowerBounds so that later passes
                     ' can reuse it without recomputing.
-                    _weights(Gap) = CDbl(Tokens(Factors(Hue).Var.VarNo))
+                    _weights(Gap) = CDbl(Tokens(Factors(ResponseIndex).Var.VarNo))
                     LowerBounds(Italic) = _weights(Gap)
                     With Items(Bin)
                         If .Cube(Bold, Glow, Shadow) = -1.7E+308 Then
@@ -217,7 +217,7 @@ Namespace Reporting
             For Brightness = 1 To _sampleSize
                 Exponents(Brightness) = Exponents(Brightness) / Outline
             Next
-            For Italic = Margin To Span
+            For Italic = FirstObs To ObsCount
                 If Italic Mod 50 = 0 Then
                     StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, StringTable.ReadString(920735) & Italic)
                     ChartHelpers.PollForCancel()
@@ -238,14 +238,14 @@ Namespace Reporting
                     Gap = 0
                     For RelationIndex = 1 To AxisSetup.TermCount
                         If _includeFlags(RelationIndex) = 1 Then
-                            Cursor = Len(_labelGrid(RelationIndex, 0))
-                            Phase = _labelLengths(RelationIndex)
+                            Cursor = Len(TermNames(RelationIndex, 0))
+                            Phase = TermDF(RelationIndex)
                             For Brightness = 1 To Phase
                                 Gap = Gap + 1
                                 Product = 1
                                 Brush = Brightness - 1
                                 For InnerIndex = 1 To Cursor
-                                    LetterIndex = Asc(Mid(_labelGrid(RelationIndex, 0), InnerIndex, 1)) - 64
+                                    LetterIndex = Asc(Mid(TermNames(RelationIndex, 0), InnerIndex, 1)) - 64
                                     Marker = FactorBase(LetterIndex) - 1
                                     Residue = Brush Mod Marker
                                     If ColorIndices(LetterIndex) = FactorBase(LetterIndex) Then
@@ -263,7 +263,7 @@ Namespace Reporting
                         End If
                     Next
                     Gap = Gap + 1
-                    _weights(Gap) = CDbl(Tokens(Factors(Hue).Var.VarNo))
+                    _weights(Gap) = CDbl(Tokens(Factors(ResponseIndex).Var.VarNo))
                     LowerBounds(Italic) = _weights(Gap)
                     ' Second pass: sums of squares and cross-products about the column means. This
                     ' needs the means from the first pass, which is why the rows are read twice.
@@ -288,15 +288,15 @@ Namespace Reporting
             For RelationIndex = 1 To AxisSetup.TermCount
                 If _includeFlags(RelationIndex) = 1 Then
                     Width = Height + 1
-                    Height = Height + _labelLengths(RelationIndex)
+                    Height = Height + TermDF(RelationIndex)
                     For Locked = Width To Height
                         MatrixRoutines.PivotTableau(Locked, _sampleSize, CovarianceMatrix, Percentiles)
                     Next
                 End If
             Next
             MatrixPrintHelpers.CopyRowsThresholded(1, Strike, 1, Underline, CovarianceMatrix, Matrix, 1)
-            ReDim Quantiles(AxisSetup.TotalTermIndex)
-            Quantiles(Enabled) = CovarianceMatrix(Dash, Hatch)
+            ReDim TermSS(AxisSetup.TotalTermIndex)
+            TermSS(IncludedCount) = CovarianceMatrix(Dash, Hatch)
             Height = 0
             Visible = 0
             For Selected = 1 To AxisSetup.TermCount
@@ -312,7 +312,7 @@ Namespace Reporting
                         Next
                     End If
                     Width = Height + 1
-                    Height = Width + _labelLengths(Selected) - 1
+                    Height = Width + TermDF(Selected) - 1
                     For Locked = Width To Height
                         MatrixRoutines.PivotTableau(Locked, _sampleSize, CovarianceMatrix, Percentiles)
                     Next
@@ -320,26 +320,26 @@ Namespace Reporting
                     ' pivoted again from the full-model state, i.e. its contribution given all
                     ' other selected terms. Results below ChartScale are treated as round-off and
                     ' set to zero.
-                    Quantiles(Selected) = Math.Abs(CovarianceMatrix(Dash, Hatch) - Matrix(Dash, Hatch))
-                    If Quantiles(Selected) < GlobalSettings.ChartScale Then
-                        Quantiles(Selected) = 0
+                    TermSS(Selected) = Math.Abs(CovarianceMatrix(Dash, Hatch) - Matrix(Dash, Hatch))
+                    If TermSS(Selected) < GlobalSettings.ChartScale Then
+                        TermSS(Selected) = 0
                     End If
                 End If
             Next
-            LogLinearReports.FitCellModels(AxisSetup, Items, _labelGrid, FactorBase, Entries, _panelForm)
-            If Group > 1 Then
+            LogLinearReports.FitCellModels(AxisSetup, Items, TermNames, FactorBase, Entries, _panelForm)
+            If FixedFactorCount > 1 Then
                 For Selected = 1 To AxisSetup.TotalTermIndex
                     If _wasIncluded(Selected) = 1 Then
                         If _includeFlags(Selected) <> 1 Then
                             StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, StringTable.ReadString(920971) & Selected)
                             If Selected <= AxisSetup.TermCount Then
                                 ChartHelpers.PollForCancel()
-                                Dimension = InStr(_labelGrid(Selected, 0), StringTable.ReadString(37525)) - 1
+                                Dimension = InStr(TermNames(Selected, 0), StringTable.ReadString(37525)) - 1
                                 ReDim TickPositions(Dimension)
                                 ReDim Bins(Dimension)
                                 Baseline = 1
                                 For Cell = 1 To Dimension
-                                    TickPositions(Cell) = Asc(Mid(_labelGrid(Selected, 0), Cell, 1)) - 64
+                                    TickPositions(Cell) = Asc(Mid(TermNames(Selected, 0), Cell, 1)) - 64
                                     Baseline *= FactorBase(TickPositions(Cell))
                                     Bins(Cell) = FactorBase(TickPositions(Cell))
                                 Next
@@ -357,7 +357,7 @@ Namespace Reporting
                                     Next
                                     Ticks(1) = Ticks(1) - Ticks(Resolution)
                                 Next
-                                For Italic = Margin To Span
+                                For Italic = FirstObs To ObsCount
                                     If Italic Mod 50 = 0 Then
                                         ChartHelpers.PollForCancel()
                                         StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, StringTable.ReadString(921018) & Italic)
@@ -373,7 +373,7 @@ Namespace Reporting
                                         ColorScheme.Exponents(Section) = ColorScheme.Exponents(Section) + LowerBounds(Italic)
                                     End If
                                 Next
-                                _labelLengths(Selected) = -1
+                                TermDF(Selected) = -1
                                 Multiplier = 0
                                 Steps = 0
                                 Minimum = 0
@@ -381,7 +381,7 @@ Namespace Reporting
                                     If Histogram(Columns) > 0 Then
                                         Steps = Steps + Histogram(Columns)
                                         Multiplier += ColorScheme.Exponents(Columns)
-                                        _labelLengths(Selected) = _labelLengths(Selected) + 1
+                                        TermDF(Selected) = TermDF(Selected) + 1
                                     End If
                                 Next
                                 If Steps > 0 Then
@@ -393,12 +393,12 @@ Namespace Reporting
                                         Ratio += Histogram(Columns) * SpecialFunctions.SafeAdd(ColorScheme.Exponents(Columns) / Histogram(Columns), -Tolerance) ^ 2
                                     End If
                                 Next
-                                Quantiles(Selected) = 0
-                                If _labelLengths(Selected) > 0 Then
-                                    Quantiles(Selected) = Ratio
+                                TermSS(Selected) = 0
+                                If TermDF(Selected) > 0 Then
+                                    TermSS(Selected) = Ratio
                                 End If
                             Else
-                                Quantiles(Selected) = Matrix2(Dash, Hatch)
+                                TermSS(Selected) = Matrix2(Dash, Hatch)
                             End If
                             ' The matrix is reloaded from the raw sums in Matrix2 so that these
                             ' pivots run in sequence from nothing. Weight holds the current
@@ -411,12 +411,12 @@ Namespace Reporting
                             For RelationIndex = 1 To Selected - 1
                                 If _wasIncluded(RelationIndex) > 0 Then
                                     Style = 1
-                                    Position = Len(_labelGrid(RelationIndex, 0))
+                                    Position = Len(TermNames(RelationIndex, 0))
                                     For Brightness = 1 To Position
                                         ' A term counts as contained only if every one of its
                                         ' letters appears in this label. Setting Brightness to
                                         ' Position ends the scan early.
-                                        If InStr(_labelGrid(Selected, 0), Mid(_labelGrid(RelationIndex, 0), Brightness, 1)) = 0 Then
+                                        If InStr(TermNames(Selected, 0), Mid(TermNames(RelationIndex, 0), Brightness, 1)) = 0 Then
                                             Brightness = Position
                                             Style = 0
                                         End If
@@ -424,7 +424,7 @@ Namespace Reporting
                                     If Style = 1 Then
                                         If _includeFlags(RelationIndex) = 1 Then
                                             Width = Height + 1
-                                            Height = Width + _labelLengths(RelationIndex) - 1
+                                            Height = Width + TermDF(RelationIndex) - 1
                                             For Locked = Width To Height
                                                 MatrixRoutines.PivotTableau(Locked, _sampleSize, CovarianceMatrix, Percentiles)
                                             Next
@@ -434,12 +434,12 @@ Namespace Reporting
                                                 Threshold = 0
                                             End If
                                         Else
-                                            Threshold = Quantiles(RelationIndex)
+                                            Threshold = TermSS(RelationIndex)
                                         End If
-                                        _labelLengths(Selected) = _labelLengths(Selected) - _labelLengths(RelationIndex)
-                                        Quantiles(Selected) = Quantiles(Selected) - Threshold
-                                        If Quantiles(Selected) < GlobalSettings.ChartScale Then
-                                            Quantiles(Selected) = 0
+                                        TermDF(Selected) = TermDF(Selected) - TermDF(RelationIndex)
+                                        TermSS(Selected) = TermSS(Selected) - Threshold
+                                        If TermSS(Selected) < GlobalSettings.ChartScale Then
+                                            TermSS(Selected) = 0
                                         End If
                                     Else
                                         Threshold = 0
@@ -449,14 +449,14 @@ Namespace Reporting
                                         ' built.
                                         If _includeFlags(RelationIndex) = 1 Then
                                             Width = Height + 1
-                                            Height = Width + _labelLengths(RelationIndex) - 1
+                                            Height = Width + TermDF(RelationIndex) - 1
                                         End If
                                     End If
                                 End If
                             Next
                         End If
-                        If _labelLengths(Selected) < 0 Then
-                            _labelLengths(Selected) = 0
+                        If TermDF(Selected) < 0 Then
+                            TermDF(Selected) = 0
                         End If
                     End If
                 Next
@@ -465,32 +465,32 @@ Namespace Reporting
             ' Residual degrees of freedom are the rows used minus 1 minus the degrees of freedom
             ' of every originally included term. For 30 rows and terms with 2 and 3, this gives
             ' 24.
-            _labelLengths(AxisSetup.TotalTermIndex) = AxisSetup.RowsUsed - 1
+            TermDF(AxisSetup.TotalTermIndex) = AxisSetup.RowsUsed - 1
             For RelationIndex = 1 To AxisSetup.TermCount
                 If _wasIncluded(RelationIndex) > 0 Then
-                    _labelLengths(AxisSetup.TotalTermIndex) = _labelLengths(AxisSetup.TotalTermIndex) - _labelLengths(RelationIndex)
+                    TermDF(AxisSetup.TotalTermIndex) = TermDF(AxisSetup.TotalTermIndex) - TermDF(RelationIndex)
                 End If
             Next
             ChartHelpers.PollForCancel()
-            If Quantiles(AxisSetup.TotalTermIndex) < 0 Then
-                Quantiles(AxisSetup.TotalTermIndex) = 0
+            If TermSS(AxisSetup.TotalTermIndex) < 0 Then
+                TermSS(AxisSetup.TotalTermIndex) = 0
             End If
             For RelationIndex = 1 To AxisSetup.TotalTermIndex
                 ' A term with no degrees of freedom gets no share. A negative count, meaning more
                 ' columns than the rows support, aborts with an error.
-                If _labelLengths(RelationIndex) = 0 Then
-                    Quantiles(RelationIndex) = 0
-                ElseIf _labelLengths(RelationIndex) < 0 Then
+                If TermDF(RelationIndex) = 0 Then
+                    TermSS(RelationIndex) = 0
+                ElseIf TermDF(RelationIndex) < 0 Then
                     _errorMessage = Aliases(67)
                     Exit Sub
                 End If
             Next
-            _labelLengths(AxisSetup.TotalTermIndex) = _labelLengths(AxisSetup.TotalTermIndex)
-            AxisSetup.ResidualDF = _labelLengths(AxisSetup.TotalTermIndex)
+            TermDF(AxisSetup.TotalTermIndex) = TermDF(AxisSetup.TotalTermIndex)
+            AxisSetup.ResidualDF = TermDF(AxisSetup.TotalTermIndex)
             ' With grouping, the total term's remainder is reported; otherwise the full-model
             ' residual is reported.
-            If Group > 1 Then
-                SourceRange.ResultValue = Quantiles(AxisSetup.TotalTermIndex)
+            If FixedFactorCount > 1 Then
+                SourceRange.ResultValue = TermSS(AxisSetup.TotalTermIndex)
             Else
                 SourceRange.ResultValue = Matrix(Dash, Hatch)
             End If

@@ -27,7 +27,7 @@ Partial Friend NotInheritable Class ChartCalculator
         Next
 
         ' The extra last slot holds the response variable after the factors.
-        Values(Column).VarNo = Factors(Hue).Var.VarNo
+        Values(Column).VarNo = Factors(ResponseIndex).Var.VarNo
 
         MarginRight = 0
 
@@ -41,9 +41,9 @@ Partial Friend NotInheritable Class ChartCalculator
         ReDim Tokens(MarginRight)
 
         AxisSetup.GrandN = 0
-        ReDim Counts(Span), LowerBounds(Span)
+        ReDim Counts(ObsCount), LowerBounds(ObsCount)
 
-        For Italic = Margin To Span
+        For Italic = FirstObs To ObsCount
 
             ' Every 1000 rows the loop checks for cancel and shows progress.
             If Italic Mod 1000 = 0 Then
@@ -56,7 +56,7 @@ Partial Friend NotInheritable Class ChartCalculator
                 ProcDataHelpers.LoadRowValuesOrBlank(Italic, Column, Values, Tokens, Row)
 
                 If Row = 0 Then
-                    LowerBounds(Italic) = CDbl(Tokens(Factors(Hue).Var.VarNo))
+                    LowerBounds(Italic) = CDbl(Tokens(Factors(ResponseIndex).Var.VarNo))
                     Counts(Italic) = 1
                     If LowerBounds(Italic) < ScatterBuilder.GrandMin Then ScatterBuilder.GrandMin = LowerBounds(Italic)
                     If LowerBounds(Italic) > ScatterBuilder.GrandMax Then ScatterBuilder.GrandMax = LowerBounds(Italic)
@@ -197,14 +197,14 @@ Partial Friend NotInheritable Class ChartCalculator
         StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, StringTable.ReadString(921203))
 
         For RelationIndex = 1 To AxisSetup.NumTerms
-            If InStr(_labelGrid(RelationIndex, 0), StringTable.ReadString(37525)) = 0 Then
-                RowCount = Len(_labelGrid(RelationIndex, 0))
+            If InStr(TermNames(RelationIndex, 0), StringTable.ReadString(37525)) = 0 Then
+                RowCount = Len(TermNames(RelationIndex, 0))
                 Cell = 0
                 Brightness = 1
                 Phase = 1
                 Do
                     Cell += 1
-                    FormatText = Mid(_labelGrid(RelationIndex, 0), Cell, 1)
+                    FormatText = Mid(TermNames(RelationIndex, 0), Cell, 1)
                     If FormatText = StringTable.ReadString(37525) Then
                         Brightness = 0
                     ElseIf FormatText = StringTable.ReadString(37224) Then
@@ -216,12 +216,12 @@ Partial Friend NotInheritable Class ChartCalculator
                         Phase = Phase * (FactorBase(Asc(FormatText) - 64) - Brightness)
                     End If
                 Loop Until Cell = RowCount
-                _labelLengths(RelationIndex) = Phase
+                TermDF(RelationIndex) = Phase
             End If
 
             ' A factor with no levels contributes a negative multiplier, so the span is clamped at
             ' zero.
-            If _labelLengths(RelationIndex) < 0 Then _labelLengths(RelationIndex) = 0
+            If TermDF(RelationIndex) < 0 Then TermDF(RelationIndex) = 0
         Next
     End Sub
 

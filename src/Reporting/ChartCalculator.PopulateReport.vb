@@ -44,18 +44,18 @@ Partial Friend NotInheritable Class ChartCalculator
 			.AlphaTitle = StringTable.ReadString(181898)
 		End With
 
-		ListSamples.LoadDefaultSizes(SourceRange.Precision, Gamma)
+		ListSamples.LoadDefaultSizes(SourceRange.Precision, ValueLabelMode)
 		ReDim Indices(0)
 
 		SpecParser.ParseIndexList(
-			1, _panelObjects(1).V(0), GlobalSettings.FirstRowIndex, Contrast,
+			1, _panelObjects(1).V(0), GlobalSettings.FirstRowIndex, ResponseCount,
 			Indices, False, "")
 
-		' Factors is 1-based, so slot 0 stays unused. With Contrast at 0 it is never allocated and
+		' Factors is 1-based, so slot 0 stays unused. With ResponseCount at 0 it is never allocated and
 		' the loop below does not run.
-		If Contrast > 0 Then
-			ReDim Factors(Contrast)
-			For Brightness = 1 To Contrast
+		If ResponseCount > 0 Then
+			ReDim Factors(ResponseCount)
+			For Brightness = 1 To ResponseCount
 				Factors(Brightness).Var.VarNo = Indices(Brightness)
 				CellClassifier.SetFactorDefaults(Factors(Brightness))
 			Next
@@ -69,7 +69,7 @@ Partial Friend NotInheritable Class ChartCalculator
 
 		AutoReportModule.ResetDocumentState(ChartKind)
 
-		For Hue = 1 To Contrast
+		For ResponseIndex = 1 To ResponseCount
 			' These fields are cleared for every factor so ReadSettings cannot inherit values from
 			' the previous factor.
 			AxisSetup.ColumnIndex = 0
@@ -83,21 +83,21 @@ Partial Friend NotInheritable Class ChartCalculator
 
 			If Len(_errorMessage) > 0 Then GoTo L2
 
-			If Cap = 1 Then Tag = StringTable.ReadString(639277)
+			If TermListOnly = 1 Then ModelString = StringTable.ReadString(639277)
 
 			SelectFixedFactors()
 
 			If Len(_errorMessage) > 0 Then GoTo L2
 
-			PatternTables.BuildTables(AxisSetup.ColumnIndex, Bias, AxisSetup.StartIndex, AxisSetup.EndIndex, CellCodes, _labelGrid, Sizes, _labelLengths, FactorKinds)
+			PatternTables.BuildTables(AxisSetup.ColumnIndex, ExtraFactor, AxisSetup.StartIndex, AxisSetup.EndIndex, CellCodes, TermNames, FixedFactors, TermDF, FactorKinds)
 
-			' With Cap set, only the segment text is produced for the first factor. Exit For then
+			' With TermListOnly set, only the segment text is produced for the first factor. Exit For then
 			' skips all reports, the section list and the settings report.
-			If Cap = 1 Then
+			If TermListOnly = 1 Then
 
 				BuildSegmentText()
-				_panelObjects(132).V(0) = Tag
-				PatternTables.SetPanelText(132, Tag, _panelForm)
+				_panelObjects(132).V(0) = ModelString
+				PatternTables.SetPanelText(132, ModelString, _panelForm)
 				MsgBox(Aliases(65))
 
 				Exit For
@@ -109,7 +109,7 @@ Partial Friend NotInheritable Class ChartCalculator
 
 			ChartHelpers.PollForCancel()
 
-			PatternTables.BuildNames(AxisSetup, FactorKinds, AxisSetup.EndIndex, Bias, _includeFlags, _labelGrid, LabelNames, Orders, CellCodes)
+			PatternTables.BuildNames(AxisSetup, FactorKinds, AxisSetup.EndIndex, ExtraFactor, _includeFlags, TermNames, LabelNames, Orders, CellCodes)
 
 			InitializeData()
 
@@ -135,11 +135,11 @@ Partial Friend NotInheritable Class ChartCalculator
 					SolveCoefficients()
 				End If
 				ChartHelpers.PollForCancel()
-				' Pad and Shift are cleared first because the two passes (Mark 1, then Mark 2) add
+				' FooterCount and PrefixCount are cleared first because the two passes (Mark 1, then Mark 2) add
 				' to them. Their totals size the headers below.
 				If Lookup Then
-					Pad = 0
-					Shift = 0
+					FooterCount = 0
+					PrefixCount = 0
 					Mark = 1
 					BuildLookupSection()
 					Mark = 2
@@ -147,7 +147,7 @@ Partial Friend NotInheritable Class ChartCalculator
 				End If
 
 				If Tally Then
-					Rank2 = 0
+					SuffixCount = 0
 					BuildTallySection()
 				End If
 
@@ -158,11 +158,11 @@ Partial Friend NotInheritable Class ChartCalculator
 
 				ChartHelpers.PollForCancel()
 
-				ChartKind.Ptt.Line1b = ProcDataHelpers.GetVarDisplayName(Factors(Hue), SourceRange.Precision, 0)
+				ChartKind.Ptt.Line1b = ProcDataHelpers.GetVarDisplayName(Factors(ResponseIndex), SourceRange.Precision, 0)
 
 				ChartHelpers.PollForCancel()
 
-				If Sample Then WriteRows()
+				If ReportWanted Then WriteRows()
 
 				ChartHelpers.PollForCancel()
 
@@ -174,15 +174,15 @@ Partial Friend NotInheritable Class ChartCalculator
 					SourceRange.Ratio = 0
 				End If
 
-				If EndIndex Then LogLinearReports.WriteInteractionReport(AxisSetup, SourceRange, Entries, Flags, _labelLengths, FactorKinds, _wasIncluded, Orders, _labelGrid, Quantiles, Aliases, ChartKind, _rulers, Sections, Bucket, _decimalFormat)
+				If InteractionReportWanted Then LogLinearReports.WriteInteractionReport(AxisSetup, SourceRange, Entries, Flags, TermDF, FactorKinds, _wasIncluded, Orders, TermNames, TermSS, Aliases, ChartKind, _rulers, Sections, PowerWanted, _decimalFormat)
 
-				If StartIndex Then LogLinearReports.WriteMainEffectsReport(AxisSetup, SourceRange, Entries, Flags, _labelLengths, FactorKinds, _wasIncluded, Orders, _labelGrid, Quantiles, Aliases, ChartKind, _rulers, Sections, _decimalFormat)
+				If MainEffectsReportWanted Then LogLinearReports.WriteMainEffectsReport(AxisSetup, SourceRange, Entries, Flags, TermDF, FactorKinds, _wasIncluded, Orders, TermNames, TermSS, Aliases, ChartKind, _rulers, Sections, _decimalFormat)
 
-				If Stride Then LogLinearReports.WriteResidualReport(AxisSetup, SourceRange, Entries, Flags, _labelLengths, FactorKinds, _wasIncluded, Orders, _labelGrid, Quantiles, Aliases, ChartKind, _rulers, Sections, _decimalFormat)
+				If ResidualReportWanted Then LogLinearReports.WriteResidualReport(AxisSetup, SourceRange, Entries, Flags, TermDF, FactorKinds, _wasIncluded, Orders, TermNames, TermSS, Aliases, ChartKind, _rulers, Sections, _decimalFormat)
 
-				If Skip <> 0 And AxisSetup.Period > 0 Then LogLinearReports.WriteDescriptiveReport(AxisSetup, SourceRange, Entries, Flags, _labelLengths, FactorKinds, _wasIncluded, Orders, _labelGrid, Quantiles, Aliases, ChartKind, _rulers, Sections, _decimalFormat)
+				If DescriptiveReportWanted <> 0 And AxisSetup.Period > 0 Then LogLinearReports.WriteDescriptiveReport(AxisSetup, SourceRange, Entries, Flags, TermDF, FactorKinds, _wasIncluded, Orders, TermNames, TermSS, Aliases, ChartKind, _rulers, Sections, _decimalFormat)
 
-				If Grouping Then LogLinearReports.WriteCrossTabReport(AxisSetup, SourceRange, Entries, Flags, _labelLengths, FactorKinds, _wasIncluded, Orders, _labelGrid, Quantiles, Aliases, ChartKind, _rulers, Sections, _decimalFormat)
+				If CrossTabReportWanted Then LogLinearReports.WriteCrossTabReport(AxisSetup, SourceRange, Entries, Flags, TermDF, FactorKinds, _wasIncluded, Orders, TermNames, TermSS, Aliases, ChartKind, _rulers, Sections, _decimalFormat)
 
 				ChartHelpers.PollForCancel()
 
@@ -191,26 +191,26 @@ Partial Friend NotInheritable Class ChartCalculator
 				ChartHelpers.PollForCancel()
 
 				If Lookup <> 0 Or Tally <> 0 Then
-					Trim = Pad + Shift + Rank2
+					PictureCount = FooterCount + PrefixCount + SuffixCount
 
 					' ReDim Preserve allocates a new array, so Footers is left unchanged. Headers
-					' keeps the first Pad footer entries, then the Shift prefixes, then the Rank2
-					' suffixes. For example, Pad=2, Shift=3, Rank2=1 gives Trim=6,
+					' keeps the first FooterCount footer entries, then the PrefixCount prefixes, then the SuffixCount
+					' suffixes. For example, FooterCount=2, PrefixCount=3, SuffixCount=1 gives PictureCount=6,
 					' Headers(3..5)=Prefixes(1..3) and Headers(6)=Suffixes(1).
 					Headers = Footers
-					ReDim Preserve Headers(Trim)
+					ReDim Preserve Headers(PictureCount)
 
-					For i = 1 To Shift
-						Headers(Pad + i) = Prefixes(i)
+					For i = 1 To PrefixCount
+						Headers(FooterCount + i) = Prefixes(i)
 					Next
 
-					For j = 1 To Rank2
-						Headers(Pad + Shift + j) = Suffixes(j)
+					For j = 1 To SuffixCount
+						Headers(FooterCount + PrefixCount + j) = Suffixes(j)
 					Next
 
 					ChartKind.FirstSectionTitle = 1
 
-					AutoReportModule.SyncState(Trim, StringTable.ReadString(306785), 77, 76, 9, Headers, SourceRange.Flag, Aliases, _rulers, Sections, ChartKind)
+					AutoReportModule.SyncState(PictureCount, StringTable.ReadString(306785), 77, 76, 9, Headers, SourceRange.Flag, Aliases, _rulers, Sections, ChartKind)
 				End If
 
 				If ColorScheme.ChartEnabled Then DrawCharts()
@@ -222,23 +222,23 @@ Partial Friend NotInheritable Class ChartCalculator
 			GlobalSettings.CurrentSheetFormat.ActiveFlag = -1
 
 			' Page breaks go only between factors, never after the last one.
-			If Hue < Contrast Then
+			If ResponseIndex < ResponseCount Then
 				AutoReportModule.HandlePageBreak(ChartKind)
 				GlobalSettings.CurrentSheetFormat.Anchored = 0
 			End If
 
 		Next
 
-		If Cap = 0 Then
+		If TermListOnly = 0 Then
 
 			AutoReportModule.ReadSectionList(0, SourceRange.Flag, Sections, Aliases)
 
 			_panelForm.BuildProcSettingsReport(1, ChartKind)
 		End If
 
-' Both the normal path and L1 (via Resume) end here. When Cap is 1, the loop exited early and the
+' Both the normal path and L1 (via Resume) end here. When TermListOnly is 1, the loop exited early and the
 ' output view is not restored.
-L0:		If Cap = 0 Then
+L0:		If TermListOnly = 0 Then
 			AutoReportModule.RestoreOutputView(True)
 		End If
 

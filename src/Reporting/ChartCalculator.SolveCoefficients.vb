@@ -67,16 +67,16 @@ Namespace Reporting
 
                 If (Marks(Axis) = 1) Then
                     For RelationIndex = 1 To AxisSetup.StartIndex
-                        CurrentRelation = _labelGrid(RelationIndex, 0)
+                        CurrentTerm = TermNames(RelationIndex, 0)
                         If (_includeFlags(RelationIndex) = 1) Then
-                            Cursor = Len(CurrentRelation)
+                            Cursor = Len(CurrentTerm)
                             ' This is cleared for each relation so only that relation's letters
                             ' carry levels and the rest stay zero.
                             ReDim ExponentRow(AxisSetup.ColumnIndex)
                             For CharIndex = 1 To Cursor
                                 ' Asc minus 64 maps "A" to 1 and "B" to 2, so relation labels must
                                 ' be uppercase letters within the range of ColorIndices.
-                                Cell = Asc(Mid(CurrentRelation, CharIndex, 1)) - 64
+                                Cell = Asc(Mid(CurrentTerm, CharIndex, 1)) - 64
                                 ExponentRow(Cell) = ColorIndices(Cell)
                             Next CharIndex
                             PatternTables.ComputeLinearSumFactors(AxisSetup, ExponentRow, Rank, Section)
@@ -125,16 +125,16 @@ Namespace Reporting
             Gap = 0
             For RelationIndex = 1 To AxisSetup.StartIndex
                 If (_includeFlags(RelationIndex) = 1) Then
-                    Cursor = Len(_labelGrid(RelationIndex, 0))
-                    Phase = _labelLengths(RelationIndex)
+                    Cursor = Len(TermNames(RelationIndex, 0))
+                    Phase = TermDF(RelationIndex)
                     For Brightness = 1 To Phase
                         ' Gap counts across all included relations, so _weights needs room for the
-                        ' sum of their _labelLengths.
+                        ' sum of their TermDF.
                         Gap = Gap + 1
                         Product = 1.0#
                         Brush = Brightness - 1
                         For InnerIndex = 1 To Cursor
-                            LetterIndex = Asc(Mid(_labelGrid(RelationIndex, 0), InnerIndex, 1)) - 64
+                            LetterIndex = Asc(Mid(TermNames(RelationIndex, 0), InnerIndex, 1)) - 64
                             Marker = FactorBase(LetterIndex) - 1
                             ' Marker is a divisor, so every factor named in an included relation
                             ' needs a FactorBase of at least 2. Brightness-1 is read as a

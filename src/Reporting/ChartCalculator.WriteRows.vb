@@ -28,18 +28,18 @@ Partial Friend NotInheritable Class ChartCalculator
                 ' The last row never gets a reference or a letter suffix.
                 If Brightness < AxisSetup.EndIndex Then
                     If Flags(Brightness) > 0 Then
-                        Data(3) = _labelGrid(Flags(Brightness), 0)
+                        Data(3) = TermNames(Flags(Brightness), 0)
                     End If
                 End If
 
-                Data(1) = _labelGrid(Brightness, 0)
+                Data(1) = TermNames(Brightness, 0)
 
-                If Len(_labelGrid(Brightness, 0)) = 1 And Brightness < AxisSetup.EndIndex Then
+                If Len(TermNames(Brightness, 0)) = 1 And Brightness < AxisSetup.EndIndex Then
                     Data(1) = Data(1) & StringTable.ReadString(437982) & Names(Asc(CStr(Data(1))) - 64)
-                ElseIf InStr(_labelGrid(Brightness, 0), StringTable.ReadString(37525)) = 2 And Brightness < AxisSetup.EndIndex Then
+                ElseIf InStr(TermNames(Brightness, 0), StringTable.ReadString(37525)) = 2 And Brightness < AxisSetup.EndIndex Then
                     Data(1) = Data(1) & StringTable.ReadString(437982) & Names(Asc(CStr(Data(1))) - 64)
                 End If
-                Data(2) = _labelLengths(Brightness)
+                Data(2) = TermDF(Brightness)
                 Data(4) = LabelNames(Brightness)
 
                 AutoReportModule.AppendValues(Data(1), 0, Data(2), 0, Data(5), 0, Data(3), 0, Data(4), 0, ChartKind, "", 0)

@@ -27,10 +27,10 @@ Partial Friend NotInheritable Class ChartCalculator
     Dim YAxisLabel As String '- BWUF Default
     Dim Offset As Integer '- BWUF Update Flag
     Dim FooterText As String '- BWLF in 
-    Dim FileName As String '- BWUF in 
+    Dim CurrentChar As String '- The model-string character being read
     Dim FormatText As String '- Features Default
-    Dim ColorIndex As Integer '- Style Template data
-    Dim SymbolSize As Integer '- User's Y Font Size
+    Dim TotalRows As Integer '- Number of non-empty data rows
+    Dim ModelChoice As Integer '- Panel object 131: 0=all terms, 1=the second term set, else the typed model
     ''' <summary>
     ''' A Short holds -32768 to 32767. A Boolean True converted into it becomes -1, not 1, so
     ''' compare against True or nonzero rather than 1.
@@ -55,7 +55,7 @@ Partial Friend NotInheritable Class ChartCalculator
     Dim Remark As String '-Name of of Y Variable
     Dim Category As Integer '-X Variable Column #
     Dim CharIndex As Integer '-C Variable Column #
-    Dim CurrentRelation As String '- Current Database Filename
+    Dim CurrentTerm As String '- The term name being read or matched
     Dim Index As Integer '-Label Column #
     Dim BaseLimit As Integer '-Symbol Legend Token
     Dim Opacity As Integer '-Size Legend Token
@@ -66,7 +66,7 @@ Partial Friend NotInheritable Class ChartCalculator
     Dim RhsRecord As Integer '-Record of the right-hand-side element
     Dim PivotPosition As Integer '-Position of the pivot element
     Dim PivotRecord As Integer '-Record of the pivot element
-    Dim Group As Integer 'Data Informaiton checkbox
+    Dim FixedFactorCount As Integer '- Number of fixed factors, the extra factor included
     Dim Threshold As Double '- Y Min 
     Dim Position As Integer '- Y Min Flag
     Dim Style As Integer '- Maximum number of points 
@@ -84,7 +84,7 @@ Partial Friend NotInheritable Class ChartCalculator
     Dim Dimension As Integer '-Ticks to Left Flag
     Dim Selected As Integer '-Ticks to Right Flag
     Dim Visible As Integer '-TED Color
-    Dim Enabled As Integer '-TED Background Color
+    Dim IncludedCount As Integer '- Number of terms the model string includes
     Dim Locked As Integer '-Major Ticks to Left Flag
     Dim Width As Integer '-Major Ticks to Right Flag
     Dim Height As Integer '-Y Line Style
@@ -110,8 +110,8 @@ Partial Friend NotInheritable Class ChartCalculator
     Dim Cell As Integer '-X Text Levels
     Dim Row As Integer '-X Display Option (Text, Symbol, Both)
     Dim Column As Integer '-Y Number of Ticks (In-Text Flag)
-    Dim Span As Integer '-X Number of Ticks (In-Text Flag)
-    Dim Margin As Integer '-Y Number of Decimals
+    Dim ObsCount As Integer '- Last data row read
+    Dim FirstObs As Integer '- First data row read
     Dim Border As Integer '-Y Decimals
     Dim Fill As Integer '- Vertical Reference Line Column
     Dim Outline As Integer '- Label Reference Line Column
@@ -127,29 +127,29 @@ Partial Friend NotInheritable Class ChartCalculator
     Dim _sampleSize As Integer '-Apply Data Spacing
     Dim RelationIndex As Integer '-Width of X Data
     Dim _selectedTotal As Integer '-Label for Plot
-    Dim Grouping As Integer '-Configuration for Plot
-    Dim Skip As Integer '-Apply GLines (General Lines) to  
-    Dim Stride As Integer '-Number/Apply Regression Lines
-    Dim StartIndex As Integer '-Plot Type -Scatter, Line, Both,  
-    Dim EndIndex As Integer '-Plot Color for Box Reference Line
-    Dim Bucket As Integer '-Plot Line Style for Box Reference 
-    Dim Sample As Integer '-Plot Symbol for Box Reference Line
+    Dim CrossTabReportWanted As Integer '- Panel object 26: nonzero writes the cross-tab report
+    Dim DescriptiveReportWanted As Integer '- Panel object 25: nonzero writes the descriptive report
+    Dim ResidualReportWanted As Integer '- Panel object 24: nonzero writes the residual report
+    Dim MainEffectsReportWanted As Integer '- Panel object 23: nonzero writes the main-effects report
+    Dim InteractionReportWanted As Integer '- Panel object 78: nonzero writes the interaction report
+    Dim PowerWanted As Integer '- Panel object 120: nonzero shows power in the interaction report
+    Dim ReportWanted As Integer '- Panel object 77: nonzero writes the rows report
     Dim Tally As Integer '-Plot Color for Text/Label
     Dim Mark As Integer '-Plot Symbol for Label/Text
-    Dim Trim As Integer '-Offset Distance
-    Dim Pad As Integer '-Offset Angle
-    Dim Shift As Integer '-CI Function
-    Dim Rank2 As Integer '-Plot Color for Text
+    Dim PictureCount As Integer '- Number of plot entries in Headers
+    Dim FooterCount As Integer '- Number of Footers entries ahead of the prefixes
+    Dim PrefixCount As Integer '- Number of Prefixes entries
+    Dim SuffixCount As Integer '- Number of Suffixes entries
     Dim Lookup As Integer '-Plot Font for Text
     Dim Gain As Integer '-Offset Distance
-    Dim Bias As Integer '-Offset Angle
-    Dim Cap As Integer '-CI Function
-    Dim Tag As String '-Title1 Value
-    Dim Hue As Integer '-Title 1 Font
+    Dim ExtraFactor As Integer '- Number of the extra fixed factor, one past the last factor
+    Dim TermListOnly As Integer '- Panel object 133: 1 lists the terms instead of running
+    Dim ModelString As String '- The model's term list
+    Dim ResponseIndex As Integer '- The response being analysed
     Dim Saturation As Integer '-Title 1 Font Color
     Dim Brightness As Integer '-Sub-Title1 Font Color
-    Dim Contrast As Integer '-X Axis Font Color
-    Dim Gamma As Integer '-Y Axis Font Color
+    Dim ResponseCount As Integer '- Number of response variables parsed from panel object 1
+    Dim ValueLabelMode As Integer '- Value label display mode
     Dim ChartKind As Reporting2.HeType
     Dim SourceRange As Factors.SeriesStatistics
     Dim ScatterInput As Reporting2.ScatPlotInType
@@ -188,7 +188,7 @@ Partial Friend NotInheritable Class ChartCalculator
     Dim ExponentRow() As Integer
     Dim Rank() As Integer
     Dim Heights() As Integer
-    Dim Sizes() As Integer
+    Dim FixedFactors() As Integer
     Dim TickPositions() As Integer
     Dim ColorIndices() As Integer
     Dim Flags() As Integer
@@ -198,11 +198,11 @@ Partial Friend NotInheritable Class ChartCalculator
     Dim Solution() As Double
     Dim _wasIncluded() As Integer
     Dim _includeFlags() As Integer
-    Dim _labelGrid(,) As String
+    Dim TermNames(,) As String
     Dim CellCodes(,) As Integer
     Dim Ordinals() As Integer
     Dim Numbers() As Integer
-    Dim _labelLengths() As Integer
+    Dim TermDF() As Integer
     Dim Codes() As Integer
     Dim MatrixValues(,) As Object
     Dim LabelNames() As String
@@ -211,7 +211,7 @@ Partial Friend NotInheritable Class ChartCalculator
     Dim Records() As Object
     Dim WeightVector() As Double
     Dim Frequencies() As Integer
-    Dim Quantiles() As Double
+    Dim TermSS() As Double
     Dim Aliases() As String
     ''' <summary>
     ''' Fourteen RulerType entries, indices 0 through 13, allocated with the instance.
