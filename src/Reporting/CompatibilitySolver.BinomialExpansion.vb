@@ -34,15 +34,15 @@ Namespace Reporting
 			ReDim Indexes(Profile)
 			ReDim Captions(Profile)
 			ReDim Curvatures(Profile)
-			Tier = 0
+			FitCount = 0
 			Ply = 0
 
 			'Take care of the first term, which always occurs.
 
 			For Repeat = 0 To Minimum
-				Suffix = Chr(Repeat + 48) & _messages(52)
+				CurrentModel = Chr(Repeat + 48) & _messages(52)
 				If Repeat = 0 Then
-					Suffix = StringTable.ReadString(50523)
+					CurrentModel = StringTable.ReadString(50523)
 					BuildDesign()
 					If Len(_errorMessage) > 0 Then Exit Sub
 					BuildSegmentTable()
@@ -53,10 +53,10 @@ Namespace Reporting
 				Ply = Ply + 1
 				ProcessNotes()
 				If Len(_errorMessage) > 0 Then Exit Sub
-				Shears(Ply) = Curves(0)
-				Curvatures(Ply) = Stiffness(0)
-				Indexes(Ply) = Tiers(0)
-				Captions(Ply) = Aliases(0)
+				Shears(Ply) = PearsonChiSquares(0)
+				Curvatures(Ply) = LRChiSquares(0)
+				Indexes(Ply) = FitDF(0)
+				Captions(Ply) = FitModels(0)
 			Next Repeat
 
 			'Now expand the remaining terms and enter them into the arrays.
@@ -71,12 +71,12 @@ Namespace Reporting
 					Category = Mid(Remark, ((Repeat - 1) * (Hits + 1)) + 1, Hits + 1)
 					Ordinal = InStr(Remark, Category)
 					If Ordinal > 0 Then
-						Suffix = Left(Remark, Ordinal - 1) & Right(Remark, (Len(Remark) - Ordinal) - Len(Category) + 1)
+						CurrentModel = Left(Remark, Ordinal - 1) & Right(Remark, (Len(Remark) - Ordinal) - Len(Category) + 1)
 					Else
-						Suffix = Remark
+						CurrentModel = Remark
 					End If
-					If Right(Suffix, 1) = StringTable.ReadString(37484) Then Suffix = Left(Suffix, Len(Suffix) - 1)
-					If Left(Suffix, 1) = StringTable.ReadString(37484) Then Suffix = Right(Suffix, Len(Suffix) - 1)
+					If Right(CurrentModel, 1) = StringTable.ReadString(37484) Then CurrentModel = Left(CurrentModel, Len(CurrentModel) - 1)
+					If Left(CurrentModel, 1) = StringTable.ReadString(37484) Then CurrentModel = Right(CurrentModel, Len(CurrentModel) - 1)
 					If Right(Category, 1) = StringTable.ReadString(37484) Then Category = Left(Category, Len(Category) - 1)
 					If Left(Category, 1) = StringTable.ReadString(37484) Then Category = Right(Category, Len(Category) - 1)
 					ComputeDistribution()
@@ -87,8 +87,8 @@ Namespace Reporting
 					Captions(Ply) = Category
 					' A term's share is the base value for its order minus the value with the term
 					' removed.
-					Curvatures(Ply) = Stiffness(0) - Curvatures(Hits + 1)
-					Indexes(Ply) = Tiers(0) - Indexes(Hits + 1)
+					Curvatures(Ply) = LRChiSquares(0) - Curvatures(Hits + 1)
+					Indexes(Ply) = FitDF(0) - Indexes(Hits + 1)
 				Next Repeat
 			Next Hits
 
@@ -104,44 +104,44 @@ Namespace Reporting
 				' 0.
 				Select Case Slot
 					Case 1
-						Suffix = Remark
+						CurrentModel = Remark
 						ComputeDistribution()
 						If Len(_errorMessage) > 0 Then Exit Sub
 						ProcessNotes()
 						If Len(_errorMessage) > 0 Then Exit Sub
-						Shears(Repeat) = Curvatures(1) - Stiffness(0)
+						Shears(Repeat) = Curvatures(1) - LRChiSquares(0)
 					Case 2
-						Suffix = Remark
+						CurrentModel = Remark
 						ComputeDistribution()
 						If Len(_errorMessage) > 0 Then Exit Sub
 						ProcessNotes()
 						If Len(_errorMessage) > 0 Then Exit Sub
-						Modulus = Stiffness(0)
+						Modulus = LRChiSquares(0)
 						' Uses the same text as the separator trimmed above. The share of a
 						' two-part caption is its value less the value with that separator between
 						' its parts.
-						Suffix = Left(Remark, 1) & StringTable.ReadString(37484) & Right(Remark, 1)
+						CurrentModel = Left(Remark, 1) & StringTable.ReadString(37484) & Right(Remark, 1)
 						ComputeDistribution()
 						If Len(_errorMessage) > 0 Then Exit Sub
 						ProcessNotes()
 						If Len(_errorMessage) > 0 Then Exit Sub
-						Shears(Repeat) = Stiffness(0) - Modulus
+						Shears(Repeat) = LRChiSquares(0) - Modulus
 					Case 3
-						Suffix = Remark
+						CurrentModel = Remark
 						ComputeDistribution()
 						If Len(_errorMessage) > 0 Then Exit Sub
 						ProcessNotes()
 						If Len(_errorMessage) > 0 Then Exit Sub
-						Modulus = Stiffness(0)
+						Modulus = LRChiSquares(0)
 						Label = Left(Remark, 1)
 						Status = Mid(Remark, 2, 1)
 						Tag = Right(Remark, 1)
-						Suffix = Label & Status & StringTable.ReadString(37484) & Label & Tag & StringTable.ReadString(37484) & Status & Tag
+						CurrentModel = Label & Status & StringTable.ReadString(37484) & Label & Tag & StringTable.ReadString(37484) & Status & Tag
 						ComputeDistribution()
 						If Len(_errorMessage) > 0 Then Exit Sub
 						ProcessNotes()
 						If Len(_errorMessage) > 0 Then Exit Sub
-						Shears(Repeat) = Stiffness(0) - Modulus
+						Shears(Repeat) = LRChiSquares(0) - Modulus
 				End Select
 			Next Repeat
 

@@ -27,29 +27,29 @@ Namespace Reporting
 
       ' Revision ends as the largest VarNo, so Entries can be indexed by any variable number.
       Revision = 0
-      For _rowIndex = 1 To Chord
+      For _rowIndex = 1 To ValueCount
         If Revision < Values(_rowIndex).VarNo Then Revision = Values(_rowIndex).VarNo
       Next
 
       ReDim Entries(Revision)
       Shift2 = 0
-      ReDim Brackets(Batch)
-      ReDim Spans(Batch)
+      ReDim Brackets(TotalRows)
+      ReDim Spans(TotalRows)
 
-      For Checks = 1 To Batch
+      For Checks = 1 To TotalRows
         ' Every 1000th row polls for cancel and posts the row number to the notes panel.
         If Checks Mod 1000 = 0 Then
           ChartHelpers.PollForCancel()
           StyleMapper.AppendLine(_panel.RichTextBox_Notes, StringTable.ReadString(570508) & Checks)
         End If
         If FilterEvaluator.CanShowRow(Checks, True) Then
-          ProcDataHelpers.LoadRowValuesOrBlank(Checks, Chord, Values, Entries, Grade)
+          ProcDataHelpers.LoadRowValuesOrBlank(Checks, ValueCount, Values, Entries, Grade)
           If Grade = 0 Then
-            ' With a weight column, a row counts when its weight is positive or Load is positive.
+            ' With a weight column, a row counts when its weight is positive or CellConstant is positive.
             ' Without one, every row has weight 1 and counts.
-            If Frames > 0 Then
-              Spans(Checks) = CDbl(Entries(Frames))
-              If Spans(Checks) > 0 Or Load > 0 Then
+            If WeightColumn > 0 Then
+              Spans(Checks) = CDbl(Entries(WeightColumn))
+              If Spans(Checks) > 0 Or CellConstant > 0 Then
                 Brackets(Checks) = 1
               End If
             Else
@@ -133,9 +133,9 @@ Namespace Reporting
       End If
 
       Bound = 1
-      ' FactorCount = 3 gives Bolt = 8 and Weld = 7.
-      Bolt = CInt(2 ^ FactorCount)
-      Weld = Bolt - 1
+      ' FactorCount = 3 gives ErrorTerm = 8 and CombinationCount = 7.
+      ErrorTerm = CInt(2 ^ FactorCount)
+      CombinationCount = ErrorTerm - 1
       ' Bound is the product of (levels + 1). Levels 2 and 3 give 3 * 4 = 12.
       For _rowIndex = 1 To FactorCount
         Bound = Bound * (FactorLevels(_rowIndex) + 1)

@@ -87,7 +87,7 @@ Namespace Reporting
 				For [End] = 1 To FactorCount
 					Orders([End]) = 0
 				Next [End]
-				For Panel = 1 To Weld
+				For Panel = 1 To CombinationCount
 					PatternTables.ComputeLinearSum(FactorCount, Orders, Pairs, Retries)
 					Loads(Retries) = Loads(Retries) + Ceiling
 					Nodes(Retries) = Nodes(Retries) + 1
@@ -184,20 +184,20 @@ Namespace Reporting
 		End Sub
 
 		Private Sub ComputeStatistics()
-			For Checks = 1 To Batch
+			For Checks = 1 To TotalRows
 				If Checks Mod 1000 = 0 Then
 					ChartHelpers.PollForCancel()
 					StyleMapper.AppendLine(_panel.RichTextBox_Notes, StringTable.ReadString(570508) & CStr(Checks))
 				End If
 				If Brackets(Checks) > 0 Then
-					ProcDataHelpers.LoadRowValuesOrBlank(Checks, Chord, Values, Entries, Grade)
+					ProcDataHelpers.LoadRowValuesOrBlank(Checks, ValueCount, Values, Entries, Grade)
 					For Group = 1 To FactorCount
 						Counts(Group) = PatternTables.ComputeGroupStatistic(Entries(Factors(Group).Var.VarNo), FactorLevels(Group), Group, Factors(Group).Var.DataType, Cells)
 					Next Group
 					PatternTables.ComputeLinearSum(FactorCount, Counts, Pairs, Retries)
 					' Without a weight column, each row counts as 1.
-					If Frames > 0 Then
-						Shear = CDbl(Entries(Frames))
+					If WeightColumn > 0 Then
+						Shear = CDbl(Entries(WeightColumn))
 					Else
 						Shear = 1
 					End If
@@ -207,14 +207,14 @@ Namespace Reporting
 			Next Checks
 
 			' The constant is added to every cell, including cells that no data row reached.
-			If Load > 0 Then
+			If CellConstant > 0 Then
 				For Group = 1 To FactorCount
 					Counts(Group) = 1
 					Orders(Group) = 1
 				Next Group
 				For Run = 1 To CellCount
 					PatternTables.ComputeLinearSum(FactorCount, Counts, Pairs, Retries)
-					_weights(Retries) = _weights(Retries) + Load
+					_weights(Retries) = _weights(Retries) + CellConstant
 					AdvanceCounters()
 				Next Run
 			End If

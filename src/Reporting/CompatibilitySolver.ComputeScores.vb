@@ -36,13 +36,13 @@ Namespace Reporting
             ' Terms are bit masks over the factors, and a subset's mask is never larger than its
             ' superset's. Going upward means each term's total already has its own sub-terms
             ' removed before it is subtracted from the larger terms.
-            For Run = 1 To Weld - 1
+            For Run = 1 To CombinationCount - 1
                 If Run Mod 8 = 0 Then
                     ChartHelpers.PollForCancel()
                 End If
                 If Markers(Run) = 1 Then
-                    Stage = Len(Keys(Run))
-                    Text = Keys(Run)
+                    Stage = Len(TermNames(Run))
+                    Text = TermNames(Run)
                     Rib = 1
                     For Height = 1 To FactorCount
                         ' Factor 1 is letter "A", factor 2 is "B", and so on. Rib becomes the
@@ -60,12 +60,12 @@ Namespace Reporting
                         PatternTables.ComputeLinearSum(FactorCount, Counts, Pairs, Retries)
                         ' Read once per cell, because only terms after Run are changed below.
                         Ceiling = Loads(Retries)
-                        For Chunk = Run + 1 To Weld
+                        For Chunk = Run + 1 To CombinationCount
                             ' Chunk keeps every bit of Run, so it is a larger term containing this
                             ' one.
                             If (Chunk And Run) = Run Then
-                                Loops = Len(Keys(Chunk))
-                                Token = Keys(Chunk)
+                                Loops = Len(TermNames(Chunk))
+                                Token = TermNames(Chunk)
                                 Deck = 1
                                 For Height = 1 To FactorCount
                                     If InStr(Token, Chr(Height + 64)) > 0 Then
@@ -103,13 +103,13 @@ Namespace Reporting
 
             RowCount = 1
 
-            For Run = 1 To Weld
+            For Run = 1 To CombinationCount
                 If Run Mod 20 = 0 Then
                     ChartHelpers.PollForCancel()
                 End If
                 If Markers(Run) = 1 Then
-                    Stage = Len(Keys(Run))
-                    Text = Keys(Run)
+                    Stage = Len(TermNames(Run))
+                    Text = TermNames(Run)
                     Rib = 1
                     For Height = 1 To FactorCount
                         If InStr(Text, Chr(Height + 64)) > 0 Then
@@ -126,8 +126,8 @@ Namespace Reporting
                         ' Chunk ranges over every sub-term of Run, including Run itself.
                         For Chunk = 1 To Run
                             If (Run And Chunk) = Chunk Then
-                                Loops = Len(Keys(Chunk))
-                                Token = Keys(Chunk)
+                                Loops = Len(TermNames(Chunk))
+                                Token = TermNames(Chunk)
                                 Deck = 1
                                 ' Factors in Chunk stay at the current cell's level. Every other
                                 ' factor starts at level 1 and is stepped through all of its Deck

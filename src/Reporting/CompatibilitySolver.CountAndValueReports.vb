@@ -8,8 +8,8 @@ Namespace Reporting
             Code = 0
             Frame = 0
 
-            ' The bound is inclusive, so Markers, Keys and Bands need at least Bolt + 1 elements.
-            For Height = 0 To Bolt
+            ' The bound is inclusive, so Markers, TermNames and TermDF need at least ErrorTerm + 1 elements.
+            For Height = 0 To ErrorTerm
                 If Height Mod 20 = 0 Then ChartHelpers.PollForCancel()
                 If Markers(Height) = 1 Then
                     ' Code counts rows written, so headers appear only once, before the first
@@ -25,15 +25,15 @@ Namespace Reporting
                     ' Index 0 stays unused. A fresh array per row keeps earlier rows' values from
                     ' carrying over.
                     ReDim Records(3)
-                    Records(1) = Keys(Height)
+                    Records(1) = TermNames(Height)
                     ' The running total covers only groups with a marker of 1, and must be updated
                     ' before it is copied into Records(3). For example, counts 4 and 6 give totals
                     ' 4 and 10.
-                    Frame = Frame + Bands(Height)
-                    Records(2) = Bands(Height)
+                    Frame = Frame + TermDF(Height)
+                    Records(2) = TermDF(Height)
                     Records(3) = Frame
 
-                    AutoReportModule.AppendValues(Records(1), 0, Records(2), Phase, Records(3), Phase, ElementKind, "", 0)
+                    AutoReportModule.AppendValues(Records(1), 0, Records(2), PrintMode, Records(3), PrintMode, ElementKind, "", 0)
                     Code = Code + 1
                 End If
             Next Height
@@ -46,8 +46,8 @@ Namespace Reporting
 
             Code = 0
 
-            ' Starts at 1, so index 0 of Tiers, Stiffness, Curves and Aliases is never read.
-            For Height = 1 To Tier
+            ' Starts at 1, so index 0 of FitDF, LRChiSquares, PearsonChiSquares and FitModels is never read.
+            For Height = 1 To FitCount
                 If Height Mod 8 = 0 Then ChartHelpers.PollForCancel()
                 If Code = 0 Then
                     AutoReportModule.SetReportTitleOnly(_messages(8), 0, ElementKind)
@@ -56,19 +56,19 @@ Namespace Reporting
                 End If
 
                 ReDim Records(6)
-                Records(1) = Tiers(Height)
-                Records(2) = ListSamples.FormatNumberValue(Stiffness(Height), StringTable.ReadString(933700))
+                Records(1) = FitDF(Height)
+                Records(2) = ListSamples.FormatNumberValue(LRChiSquares(Height), StringTable.ReadString(933700))
                 ' Upper-tail p-value: 1 minus the chi-square CDF at the statistic, with
-                ' Tiers(Height) as degrees of freedom. For example, 3.84 on 1 degree of freedom
+                ' FitDF(Height) as degrees of freedom. For example, 3.84 on 1 degree of freedom
                 ' gives about 0.05.
-                Records(3) = ListSamples.FormatNumberValue(1 - DistributionFunctions.ChiSquareCdf(Stiffness(Height), Tiers(Height)), StringTable.ReadString(935199))
-                Records(4) = ListSamples.FormatNumberValue(Curves(Height), StringTable.ReadString(933700))
-                ' Same upper-tail p-value as for Stiffness, applied to the second statistic with
+                Records(3) = ListSamples.FormatNumberValue(1 - DistributionFunctions.ChiSquareCdf(LRChiSquares(Height), FitDF(Height)), StringTable.ReadString(935199))
+                Records(4) = ListSamples.FormatNumberValue(PearsonChiSquares(Height), StringTable.ReadString(933700))
+                ' Same upper-tail p-value as for LRChiSquares, applied to the second statistic with
                 ' the same degrees of freedom.
-                Records(5) = ListSamples.FormatNumberValue(1 - DistributionFunctions.ChiSquareCdf(Curves(Height), Tiers(Height)), StringTable.ReadString(935199))
-                Records(6) = Aliases(Height)
+                Records(5) = ListSamples.FormatNumberValue(1 - DistributionFunctions.ChiSquareCdf(PearsonChiSquares(Height), FitDF(Height)), StringTable.ReadString(935199))
+                Records(6) = FitModels(Height)
 
-                AutoReportModule.AppendValues(Records(1), Phase, Records(2), Phase, Records(3), Phase, Records(4), Phase, Records(5), Phase, Records(6), 0, ElementKind, "", 0)
+                AutoReportModule.AppendValues(Records(1), PrintMode, Records(2), PrintMode, Records(3), PrintMode, Records(4), PrintMode, Records(5), PrintMode, Records(6), 0, ElementKind, "", 0)
                 Code = Code + 1
             Next Height
 

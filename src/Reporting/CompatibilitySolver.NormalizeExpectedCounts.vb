@@ -1,7 +1,7 @@
 Namespace Reporting
 Partial Friend NotInheritable Class CompatibilitySolver
     Private Sub ProcessNotes()
-        Prefix = Suffix
+        Prefix = CurrentModel
         StyleMapper.AppendLine(_panel.RichTextBox_Notes, _messages(36) & StringTable.ReadString(50523) & Prefix)
         FittedMarginBound = CellCount
         TermCount = 0
@@ -46,14 +46,14 @@ Partial Friend NotInheritable Class CompatibilitySolver
         Call ComputeGoodnessOfFit()
         'Compute the X-Squared and G-Squared
 
-        Curves(Tier) = PearsonChiSquare 'CS
-        Stiffness(Tier) = LikelihoodRatioChiSquare 'G
+        PearsonChiSquares(FitCount) = PearsonChiSquare 'CS
+        LRChiSquares(FitCount) = LikelihoodRatioChiSquare 'G
         If Prefix > StringTable.ReadString(50523) Then
-            Aliases(Tier) = Prefix
+            FitModels(FitCount) = Prefix
         Else
-            Aliases(Tier) = _messages(54)
+            FitModels(FitCount) = _messages(54)
         End If
-        Tiers(Tier) = Bands(Bolt)
+        FitDF(FitCount) = TermDF(ErrorTerm)
 
 
     End Sub
@@ -251,7 +251,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
         Else
             [Step] = 4
         End If
-        Tier = 0
+        FitCount = 0
         Mode = 0
 
         ReDim Names(10)
@@ -260,9 +260,9 @@ Partial Friend NotInheritable Class CompatibilitySolver
         ReDim Indices(10)
 
         For Repeat = 0 To [Step]
-            Suffix = Chr(Repeat + 48) & _messages(52)
+            CurrentModel = Chr(Repeat + 48) & _messages(52)
             If Repeat = 0 Then
-                Suffix = StringTable.ReadString(50523)
+                CurrentModel = StringTable.ReadString(50523)
                 BuildDesign()
 
                 If Len(_errorMessage) > 0 Then Exit Sub
@@ -276,9 +276,9 @@ Partial Friend NotInheritable Class CompatibilitySolver
             ProcessNotes()
 
             If Len(_errorMessage) > 0 Then Exit Sub
-            Heights(Mode) = Stiffness(0)
-            Moments(Mode) = Curves(0)
-            Indices(Mode) = Tiers(0)
+            Heights(Mode) = LRChiSquares(0)
+            Moments(Mode) = PearsonChiSquares(0)
+            Indices(Mode) = FitDF(0)
             Names(Mode) = Chr(Repeat + 49) & _messages(64)
         Next Repeat
 

@@ -120,15 +120,15 @@ Namespace Reporting
             End If
 
             ' ReDim clears every mark before this pass.
-            ReDim Markers(Bolt)
+            ReDim Markers(ErrorTerm)
             For _rowIndex = 1 To TermCount
                 ' A key is marked when every one of its letters occurs in at least one requested
                 ' term. The Exit For leaves Marks below Digits, so the key stays unmarked.
-                For Height = 1 To Weld
-                    Digits = Len(Keys(Height))
+                For Height = 1 To CombinationCount
+                    Digits = Len(TermNames(Height))
                     Marks = 0
                     For Checks = 1 To Digits
-                        If InStr(TermStrings(_rowIndex), Mid(Keys(Height), Checks, 1), CompareMethod.Binary) <= 0 Then
+                        If InStr(TermStrings(_rowIndex), Mid(TermNames(Height), Checks, 1), CompareMethod.Binary) <= 0 Then
                             Exit For
                         End If
                         Marks = Marks + 1
@@ -140,15 +140,15 @@ Namespace Reporting
             Next
             ' The result starts from CellCount - 1, and each marked key's band is subtracted. For
             ' example, CellCount 16 with three marked bands of 1 each gives 12.
-            Bands(Bolt) = CellCount - 1
-            For Height = 1 To Weld
+            TermDF(ErrorTerm) = CellCount - 1
+            For Height = 1 To CombinationCount
                 If Markers(Height) = 1 Then
-                    Bands(Bolt) = Bands(Bolt) - Bands(Height)
+                    TermDF(ErrorTerm) = TermDF(ErrorTerm) - TermDF(Height)
                 End If
             Next
-            ' Slots 0 and Bolt are always marked, whatever the match found.
+            ' Slots 0 and ErrorTerm are always marked, whatever the match found.
             Markers(0) = 1
-            Markers(Bolt) = 1
+            Markers(ErrorTerm) = 1
 
         End Sub
 

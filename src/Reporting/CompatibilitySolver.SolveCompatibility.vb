@@ -8,7 +8,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
         If FactorCount < 4 Then Bay = FactorCount Else Bay = 4
         ReDim Areas(Strand), Faces(Strand), Groups(Strand), Pressures(Strand), Angles(Strand), Locations(Strand), Codes(Strand), Thicknesses(Strand), Headers(Strand)
 
-        Tier = 0 : Suffix = Format : Call BuildDesign() : If Len(_errorMessage) > 0 Then Return
+        FitCount = 0 : CurrentModel = ModelString : Call BuildDesign() : If Len(_errorMessage) > 0 Then Return
 
         Call BuildSegmentTable() : Tick = 1 : Bucket = 0 : Call ProcessNotes() : If Len(_errorMessage) > 0 Then Return
 
@@ -22,13 +22,13 @@ Partial Friend NotInheritable Class CompatibilitySolver
             ' step.
             If Run Mod 8 = 0 Then ChartHelpers.PollForCancel()
             terms(Run) = TermStrings(Run)
-            For Height = 1 To Weld
-                If terms(Run) = Keys(Height) Then termCodes(Run) = Height : Exit For
+            For Height = 1 To CombinationCount
+                If terms(Run) = TermNames(Height) Then termCodes(Run) = Height : Exit For
             Next Height
         Next Run
         ChartHelpers.PollForCancel()
 
-        Areas(1) = 0.0R : Thicknesses(1) = Stiffness(0) : Faces(1) = Tiers(0) : Codes(1) = Aliases(0)
+        Areas(1) = 0.0R : Thicknesses(1) = LRChiSquares(0) : Faces(1) = FitDF(0) : Codes(1) = FitModels(0)
         Precision = 1 : Locations(1) = 1 : Headers(1) = _messages(70)
         ' The first row is the starting model, with its own fit probability and no change.
         Pressures(1) = 1 - DistributionFunctions.ChiSquareCdf(Thicknesses(Tick), Faces(Tick))
@@ -36,10 +36,10 @@ Partial Friend NotInheritable Class CompatibilitySolver
         Call WriteHeader()
         Call WriteGroupRow()
 
-        Description = Aliases(0)
+        Description = FitModels(0)
         ' This snapshot is taken per pass and refreshed after each accepted removal.
-        Dim savedMarkers(Weld) As Integer
-        For _rowIndex = 1 To Weld
+        Dim savedMarkers(CombinationCount) As Integer
+        For _rowIndex = 1 To CombinationCount
             savedMarkers(_rowIndex) = Markers(_rowIndex)
         Next _rowIndex
         Passes = 0
@@ -53,19 +53,19 @@ Partial Friend NotInheritable Class CompatibilitySolver
                 For Run = 1 To Pitch
                     If Run <> Iterations Then
                         If Segments = 0 Then
-                            Suffix = terms(Run) : Segments = 1
+                            CurrentModel = terms(Run) : Segments = 1
                         Else
-                            Suffix = Suffix & StringTable.ReadString(37484) & terms(Run)
+                            CurrentModel = CurrentModel & StringTable.ReadString(37484) & terms(Run)
                         End If
                     End If
                 Next Run
 
-                For Height = 1 To Weld
+                For Height = 1 To CombinationCount
                     ' Markers are restored from the snapshot before each candidate, so every
                     ' removal is tested against the same model. Only indices up to the match are
                     ' restored, but that covers every index the loops below read or clear.
                     Markers(Height) = savedMarkers(Height)
-                    If terms(Iterations) = Keys(Height) Then
+                    If terms(Iterations) = TermNames(Height) Then
                         Threshold = Height : Markers(Height) = 0 : Exit For
                     End If
                 Next Height
@@ -73,7 +73,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
                 ' Key indices act as bit sets, so Height is a sub-term of the dropped term when
                 ' (Height And Threshold) = Height; for example, 3 (binary 011) lies inside 7
                 ' (binary 111).
-                For Height = Weld To 1 Step -1
+                For Height = CombinationCount To 1 Step -1
                     If Markers(Height) = 1 AndAlso (Height And Threshold) = Height Then
                         FlangeCount = 0
                         For Run = 1 To Pitch
@@ -86,9 +86,9 @@ Partial Friend NotInheritable Class CompatibilitySolver
                         Next Run
                         If FlangeCount = 0 Then
                             If Segments = 0 Then
-                                Segments = 1 : Suffix = Keys(Height)
+                                Segments = 1 : CurrentModel = TermNames(Height)
                             Else
-                                Suffix = Suffix & StringTable.ReadString(37484) & Keys(Height)
+                                CurrentModel = CurrentModel & StringTable.ReadString(37484) & TermNames(Height)
                             End If
                             ' Lower sub-terms of a term just added back are unmarked, so they are
                             ' not listed a second time.
@@ -105,19 +105,19 @@ Partial Friend NotInheritable Class CompatibilitySolver
                 Tick = Tick + 1
                 Locations(Tick) = Precision
                 Headers(Tick) = terms(Iterations)
-                Codes(Tick) = Suffix
-                Thicknesses(Tick) = Stiffness(0)
-                Faces(Tick) = Tiers(0)
+                Codes(Tick) = CurrentModel
+                Thicknesses(Tick) = LRChiSquares(0)
+                Faces(Tick) = FitDF(0)
                 ' This is the change in degrees of freedom relative to the current base row; for
                 ' example, a base with 2 df and a candidate with 5 df gives 3.
-                Groups(Tick) = Tiers(0) - Faces(Precision)
-                Areas(Tick) = Math.Abs(Stiffness(0) - Thicknesses(Precision))
+                Groups(Tick) = FitDF(0) - Faces(Precision)
+                Areas(Tick) = Math.Abs(LRChiSquares(0) - Thicknesses(Precision))
                 Pressures(Tick) = 1 - DistributionFunctions.ChiSquareCdf(Thicknesses(Tick), Faces(Tick))
                 Angles(Tick) = 1 - DistributionFunctions.ChiSquareCdf(Areas(Tick), Groups(Tick))
-                ' A removal is admissible only if the reduced model still fits above Depth and the
+                ' A removal is admissible only if the reduced model still fits above MinFitProbability and the
                 ' chi-square actually changes; among admissible rows, the one with the highest fit
                 ' probability wins.
-                If Pressures(Tick) > Depth And Areas(Tick) > 0.0R Then
+                If Pressures(Tick) > MinFitProbability And Areas(Tick) > 0.0R Then
                     Girder = Girder + 1
                     If Girder = 1 Then
                         [Yield] = Pressures(Tick) : Total = Tick
@@ -139,22 +139,22 @@ Partial Friend NotInheritable Class CompatibilitySolver
             ' The chosen row becomes the base that later rows are compared against, and the term
             ' list is rebuilt from its fit.
             Precision = Total
-            Suffix = Codes(Total)
+            CurrentModel = Codes(Total)
             Call ComputeDistribution() : If Len(_errorMessage) > 0 Then Return
             Call ProcessNotes() : If Len(_errorMessage) > 0 Then Return
 
-            Description = Suffix
+            Description = CurrentModel
             Pitch = TermCount
             ReDim terms(Pitch)
             ReDim termCodes(Pitch)
             For Run = 1 To Pitch
                 terms(Run) = TermStrings(Run)
-                For Height = 1 To Weld
-                    If terms(Run) = Keys(Height) Then termCodes(Run) = Height : Exit For
+                For Height = 1 To CombinationCount
+                    If terms(Run) = TermNames(Height) Then termCodes(Run) = Height : Exit For
                 Next Height
             Next Run
-            ReDim savedMarkers(Weld)
-            For _rowIndex = 1 To Weld
+            ReDim savedMarkers(CombinationCount)
+            For _rowIndex = 1 To CombinationCount
                 savedMarkers(_rowIndex) = Markers(_rowIndex)
             Next _rowIndex
         Loop

@@ -3,7 +3,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
 
     ''' <summary>
     ''' The summary written after the second distribution (ComputeDistribution2) when its panel
-    ''' flag (Shelf) is set.
+    ''' flag (SummarySectionWanted) is set.
     ''' </summary>
     Private Sub WriteSummarySection()
         ' Stand-in: the first commit holds no part of this section and nothing beside its caller says what it writes.
@@ -11,7 +11,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
     End Sub
 
     ''' <summary>
-    ''' The section run when its panel flag (Ruler) is set: the term scores of the fitted model
+    ''' The section run when its panel flag (ChartSectionWanted) is set: the term scores of the fitted model
     ''' (ComputeScores, which nothing else starts), whose failure the caller reads from
     ''' _errorMessage.
     ''' </summary>
@@ -19,7 +19,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
         ComputeScores()
     End Sub
 
-    ''' <summary>The last section, run when its panel flag (Slices) is set.</summary>
+    ''' <summary>The last section, run when its panel flag (PlotSectionWanted) is set.</summary>
     Private Sub WritePlotSection()
         ' Stand-in: the first commit holds no part of this section and nothing beside its caller says what it draws.
         Throw New NotSupportedException("CompatibilitySolver.WritePlotSection")

@@ -14,7 +14,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private Thickness As Double
     Private RowCount As Integer
     Private ColumnCount As Integer
-    Private Depth As Double
+    Private MinFitProbability As Double
     Private Indices() As Integer
     Private Index As Integer
     Private Heights() As Double
@@ -51,11 +51,11 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private Section As Integer
     Private Panel As Integer
     Private Zone As Integer
-    Private Phase As Integer
-    Private Load As Double
+    Private PrintMode As Integer
+    Private CellConstant As Double
     Private PassDeviations() As Double
     Private Cursor As Integer
-    Private Bands() As Integer
+    Private TermDF() As Integer
     Private Ranks() As Integer
     Private Spacing As Integer
     Private Bays As Integer
@@ -79,12 +79,12 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private _errorMessage As String
     Private Weight As Double
     Private Spans() As Double
-    Private Frames As Integer
+    Private WeightColumn As Integer
     ''' <summary>
     ''' Starts as Nothing, so no panel window is linked until one is assigned.
     ''' </summary>
     Private _panel As ZENDEZO.PanelFrm
-    Private Keys() As String
+    Private TermNames() As String
     Private LikelihoodRatioChiSquare As Double
     Private ElementKind As Reporting2.HeType
     Private Tolerance As Double
@@ -112,7 +112,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private Slot As Integer
     Private TermOffsets() As Integer
     Private Bucket As Integer
-    Private Stiffness() As Double
+    Private LRChiSquares() As Double
     Private Inertia As Double
     Private Modulus As Double
     Private Stage As Integer
@@ -127,21 +127,21 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private ConvergenceLimit As Double
     Private MaxPasses As Integer
     Private Turn As Integer
-    Private Pivot As Integer
+    Private FitCapacity As Integer
     Private Lane As Integer
     Private Spacings() As Integer
     Private Nodes() As Integer
-    Private Aliases() As String
-    Private Tiers() As Integer
+    Private FitModels() As String
+    Private FitDF() As Integer
     Private Ceiling As Double
     Private Loads() As Double
     Private Source As String
     Private Yield As Double
-    Private Format As String
+    Private ModelString As String
     Private Prefix As String
-    Private Suffix As String
-    Private Tier As Integer
-    Private Shape As Integer
+    Private CurrentModel As String
+    Private FitCount As Integer
+    Private ModelChoice As Integer
     Private Gap As Double
     Private Bound As Integer
     Private Span As Integer
@@ -162,11 +162,11 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private Deck As Integer
     Private Grade As Integer
     Private Profile As Integer
-    Private Batch As Integer
+    Private TotalRows As Integer
     Private Strand As Integer
-    Private Bolt As Integer
-    Private Weld As Integer
-    Private Chord As Integer
+    Private ErrorTerm As Integer
+    Private CombinationCount As Integer
+    Private ValueCount As Integer
     Private PanelObjects() As Reporting2.PanelObjType
     Private [Variant] As Integer
     Private Moment As Double
@@ -182,7 +182,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private NextTermOffset As Integer
     Private Strain As Double
     Private Stress As Double
-    Private Curves() As Double
+    Private PearsonChiSquares() As Double
     Private Sheet As Integer
     Private Beam As Integer
     Private Girder As Integer
@@ -214,15 +214,15 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private SectionLists(1) As Reporting2.SectionListType
     Private Passes As Integer
     Private Alignment As Integer
-    Private Parts As Integer
-    Private Slices As Integer
-    Private Checkpoint As Integer
-    Private Rule As Integer
-    Private Ruler As Integer
-    Private Shelf As Integer
+    Private ValueReportWanted As Integer
+    Private PlotSectionWanted As Integer
+    Private CountReportWanted As Integer
+    Private MainSectionWanted As Integer
+    Private ChartSectionWanted As Integer
+    Private SummarySectionWanted As Integer
     Private LevelProduct As Integer
     Private Factor As Double
-    Private Seq As Integer
+    Private SearchWanted As Integer
     Private Delta As Double
     Private Run As Integer
     Private Chunk As Integer
@@ -243,9 +243,9 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private Rounding As Integer
     Private FittedMargin() As Double
     Private Markers() As Integer
-    Private Sweep As Integer
+    Private ValueLabelMode As Integer
     Private Window As Integer
-    Private Skew As Integer
+    Private VarNameMode As Integer
     ''' <summary>
     ''' This field has the same name as the Values qualifier in its type. Inside this class's
     ''' members, a plain Values refers to the field.
