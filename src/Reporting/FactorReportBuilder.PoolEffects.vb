@@ -201,10 +201,10 @@ Partial Friend NotInheritable Class FactorReportBuilder
 			Exit Sub
 		End If
 
-		Dim num, c, cStar, j, M, denomin, d, Pert, tCrit As Double
+		Dim numerator, c, cStar, j, M, denomin, d, Pert, tCrit As Double
 		Dim i As Integer
 
-		num = 0
+		numerator = 0
 		denomin = 0
 
 		For i = 1 To noOfPoints
@@ -219,14 +219,14 @@ Partial Friend NotInheritable Class FactorReportBuilder
 					wi(i) = 1.0
 				End If
 
-				num = num + wi(i) * .Value
+				numerator = numerator + wi(i) * .Value
 				denomin = denomin + wi(i)
 			End With 'Gr(i)
 		Next i
 
 		If denomin > 0.0 Then
 			Gem.SE = Math.Sqrt(1 / denomin)
-			Gem.Value = num / denomin
+			Gem.Value = numerator / denomin
 			Gem.Lower = Gem.Value - alpha * Gem.SE
 			Gem.Upper = Gem.Value + alpha * Gem.SE
 		Else
@@ -237,7 +237,7 @@ Partial Friend NotInheritable Class FactorReportBuilder
 			Gem.SE = -1.7E+308
 		End If
 
-		num = 0
+		numerator = 0
 		denomin = 0
 
 		For i = 1 To noOfPoints
@@ -251,13 +251,13 @@ Partial Friend NotInheritable Class FactorReportBuilder
 				End If
 
 				denomin = denomin + ThetaM(i)
-				num = num + ThetaM(i) * .Value
+				numerator = numerator + ThetaM(i) * .Value
 			End With 'Gr(i)
 		Next i
 
 		If denomin > 0.0 Then
 			M = denomin / noOfPoints
-			c = num / denomin
+			c = numerator / denomin
 			j = 0
 
 			For i = 1 To noOfPoints
@@ -285,7 +285,7 @@ Partial Friend NotInheritable Class FactorReportBuilder
 				End If
 
 				denomin = 0.0
-				num = 0.0
+				numerator = 0.0
 
 				For i = 1 To noOfPoints
 					If ThetaM(i) > 0.0 Then
@@ -301,13 +301,13 @@ Partial Friend NotInheritable Class FactorReportBuilder
 						ThetaM(i) = 1.0
 					End If
 
-					num = num + ThetaM(i) * Gr(i).Value
+					numerator = numerator + ThetaM(i) * Gr(i).Value
 					denomin = denomin + ThetaM(i)
 				Next i
 
 				If denomin > 0.0 Then
 					GemK.SE = Math.Sqrt(1 / denomin)
-					GemK.Value = num / denomin
+					GemK.Value = numerator / denomin
 					GemK.Lower = GemK.Value - alpha * GemK.SE
 					GemK.Upper = GemK.Value + alpha * GemK.SE
 				Else

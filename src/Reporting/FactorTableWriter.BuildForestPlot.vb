@@ -31,7 +31,7 @@ Namespace Reporting
 
             Dim i As Integer
             Dim np As Integer
-            Dim w1 As Integer
+            Dim forestRowNo As Integer
             Dim Group As Integer
             Dim Row As Integer
 
@@ -72,21 +72,21 @@ Namespace Reporting
                     ReDim _groupNames(_scatPlotMaker.NumGroups)
                     _groupNames(_scatPlotMaker.NumGroups) = StringTable.ReadString(1230470)
 
-                    w1 = 0
+                    forestRowNo = 0
                     For Group = 1 To _options.Decimals
 
                         For Row = 1 To _options.Delay
 
-                            ' w1 counts only the rows that matched a group, so the overall row
+                            ' forestRowNo counts only the rows that matched a group, so the overall row
                             ' goes directly after the last one filled.
                             If _rows(Row).Revision = Group Then
-                                w1 = w1 + 1
-                                With _forestRows(w1)
+                                forestRowNo = forestRowNo + 1
+                                With _forestRows(forestRowNo)
                                     .Number = Group
                                     ' The same alias is written again for every row of the group.
                                     _groupNames(.Number) = _options.Aliases(_rows(Row).Revision)
                                     .Label = _rows(Row).Description
-                                    .Buffer = _options.Rounding - w1 + 1
+                                    .Buffer = _options.Rounding - forestRowNo + 1
                                     .Reserve = _rows(Row).Restraints(PlotSubType).Value
                                     .Scale = _rows(Row).Restraints(PlotSubType).Lower
                                     .Payload = _rows(Row).Restraints(PlotSubType).Upper
@@ -98,11 +98,11 @@ Namespace Reporting
                             End If
                         Next Row
                     Next Group
-                    w1 = w1 + 1
-                    With _forestRows(w1)
+                    forestRowNo = forestRowNo + 1
+                    With _forestRows(forestRowNo)
                         .Number = _options.Decimals + 1
                         .Label = StringTable.ReadString(525888)
-                        .Buffer = _options.Rounding - w1 + 1
+                        .Buffer = _options.Rounding - forestRowNo + 1
                         ' The overall row in _rows sits after the Delay study rows and the
                         ' Decimals group rows. With Delay 6 and Decimals 2 it is _rows(9).
                         .Reserve = _rows(_options.Delay + _options.Decimals + 1).Restraints(PlotSubType).Value
