@@ -24,7 +24,7 @@ Partial Friend NotInheritable Class CensorSummaryReport
     SelectedIndex = SpecialFunctions.Add(2, SelectedIndex)
     With SP
       .Formtype = ZENDEZO.Enums._FormType.ScatPlotFrm1
-      .VariableLabels = Depth
+      .VariableLabels = VarNameMode
 
       .EditInteractive = PanelObjects(Repeat).V(0)
       .Overlay = 0
@@ -175,42 +175,42 @@ Private Sub RenderReport()
 
     GlobalSettings.CurrentSheetFormat.ActiveFlag = 0
     StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, Headers(33))
-    Bias = PanelObjects(66).V(0)
+    SummaryWanted = PanelObjects(66).V(0)
     ChartHelpers.PollForCancel()
-    If Bias Then
+    If SummaryWanted Then
       AutoReportModule.WriteSectionList(88, 88, Priority, Sections)
       WriteSummary()
     End If
-    If Anchor Then
+    If ResultsWanted Then
       AutoReportModule.WriteSectionList(2, 2, Priority, Sections)
       RenderResults()
     End If
-    If Multiplier Then
+    If PrintTableWanted Then
       AutoReportModule.WriteSectionList(87, 87, Priority, Sections)
       BuildPrintTable()
     End If
-    If Iteration Then
+    If ResultTableWanted Then
       AutoReportModule.WriteSectionList(71, 71, Priority, Sections)
       ComputeResults()
     End If
-    If Level Then
+    If ConfidenceReportWanted Then
       AutoReportModule.WriteSectionList(69, 69, Priority, Sections)
       WriteConfidenceIntervalReport()
     End If
-    If Shift Then
+    If ParameterReportWanted Then
       AutoReportModule.WriteSectionList(17, 17, Priority, Sections)
       WriteParameterReport()
     End If
     StyleMapper.AppendLine(_panelForm.RichTextBox_Notes, Headers(46))
 
-    If Sample Then BuildPercentilePlot(Slot, Names)
+    If PercentilePlotWanted Then BuildPercentilePlot(Slot, Names)
     ' DefaultIndex is the loop variable read by the scatter builders, so they must not change it.
     For DefaultIndex = 1 To Capacity
-      If Channel Then BuildRawScatter(Index, Notes)
-      If Marker Then BuildTransformedScatter(Index, Notes)
+      If RawScatterWanted Then BuildRawScatter(Index, Notes)
+      If TransformedScatterWanted Then BuildTransformedScatter(Index, Notes)
     Next DefaultIndex
     For DefaultIndex = 1 To Capacity
-      If Round Then BuildStressPlot(Stride, Tags)
+      If StressPlotWanted Then BuildStressPlot(Stride, Tags)
     Next DefaultIndex
 
     ' Each sheet is written only if its counter is above zero after the plots.

@@ -14,7 +14,7 @@ Partial Friend NotInheritable Class CensorSummaryReport
         SelectedIndex = PanelObjects(38).V(0)
 
         SpIn.Formtype = ZENDEZO.Enums._FormType.ScatPlotFrm1
-        SpIn.VariableLabels = Depth
+        SpIn.VariableLabels = VarNameMode
         SpIn.EditInteractive = PanelObjects(Repeat).V(0)
         SpIn.Overlay = 0
 
@@ -210,7 +210,7 @@ Partial Friend NotInheritable Class CensorSummaryReport
         SpIn.Labels.GroupLabel = StringTable.ReadString(374982)
         SpIn.OutMsg = StringTable.ReadString(1405257) & SpIn.Labels.LabelX
 
-        SpIn.VariableLabels = Depth
+        SpIn.VariableLabels = VarNameMode
         SpIn.EditInteractive = PanelObjects(Repeat).V(0)
 
         With PanelObjects(Seed)

@@ -12,7 +12,7 @@ Namespace Reporting
             AutoReportModule.SetReportTitleOnly(Headers(85), 0, HeSettings)
             AutoReportModule.ApplyRulerJustifications(_rulers(9), HeSettings)
             AutoReportModule.Invoke("", 0, "", 0, "", 0, StringTable.ReadString(830375), 0, StringTable.ReadString(85551), 0, StringTable.ReadString(85614), 0, HeSettings)
-            AutoReportModule.Invoke(StringTable.ReadString(525881), 0, Aliases(2), 0, Aliases(1), 0, StringTable.ReadString(1052731), 0, Description & StringTable.ReadString(938636), 0, Description & StringTable.ReadString(938636), 0, HeSettings)
+            AutoReportModule.Invoke(StringTable.ReadString(525881), 0, Aliases(2), 0, Aliases(1), 0, StringTable.ReadString(1052731), 0, ConfidencePercent & StringTable.ReadString(938636), 0, ConfidencePercent & StringTable.ReadString(938636), 0, HeSettings)
 
             ' Constant 1/sqrt(2*pi), the standard normal density at zero, which scales the normal
             ' density for distributions 1, 2 and 3.
@@ -21,10 +21,10 @@ Namespace Reporting
             RangeStart = Abs(DistributionFunctions.NormalQuantile(CensorRegion.CLAlpha / 2.0))
 
             ReDim Upper(Limit)
-            ' On the first iteration only groups whose coefficient is exactly -1.7E+308 are
-            ' reported; on later iterations every group is.
+            ' With ResultTableWanted at 1, only groups whose coefficient is exactly -1.7E+308 are
+            ' reported; with any other nonzero value every group is.
             For Layer = 1 To Order
-                If Iteration = 1 Then
+                If ResultTableWanted = 1 Then
                     If Coefficients(Layer) = -1.7E+308 Then
                         Rows = 0
                     Else
@@ -141,7 +141,7 @@ Namespace Reporting
                                     Extras(6) = ListSamples.FormatNumberValue(MarkerSize / (MarkerSize + MarginTop * Exp(-MarginRight)) * 100.0, Separator)
                                 End If
                             End If
-                            AutoReportModule.AppendValues(Extras(1), Phase, Extras(2), Phase, Extras(3), Phase, Extras(4), Phase, Extras(5), Phase, Extras(6), Phase, HeSettings, "", 0)
+                            AutoReportModule.AppendValues(Extras(1), PrintMode, Extras(2), PrintMode, Extras(3), PrintMode, Extras(4), PrintMode, Extras(5), PrintMode, Extras(6), PrintMode, HeSettings, "", 0)
                         End If
                     Next RightIndex
                 End If

@@ -77,34 +77,34 @@ Partial Friend NotInheritable Class CensorSummaryReport
 			CensorRegion.MP = 0.000001
 		End If
 
-		Bias = CInt(PanelObjects(66).V(0))
-		Multiplier = CInt(PanelObjects(68).V(0))
+		SummaryWanted = CInt(PanelObjects(66).V(0))
+		PrintTableWanted = CInt(PanelObjects(68).V(0))
 
-		Shift = CInt(PanelObjects(60).V(0))
-		Anchor = CInt(PanelObjects(59).V(0))
-		Level = CInt(PanelObjects(61).V(0))
-		Iteration = CInt(PanelObjects(62).V(0))
-		Channel = CInt(PanelObjects(70).V(0))
-		Round = CInt(PanelObjects(63).V(0))
-		Sample = CInt(PanelObjects(64).V(0))
-		Marker = CInt(PanelObjects(65).V(0))
+		ParameterReportWanted = CInt(PanelObjects(60).V(0))
+		ResultsWanted = CInt(PanelObjects(59).V(0))
+		ConfidenceReportWanted = CInt(PanelObjects(61).V(0))
+		ResultTableWanted = CInt(PanelObjects(62).V(0))
+		RawScatterWanted = CInt(PanelObjects(70).V(0))
+		StressPlotWanted = CInt(PanelObjects(63).V(0))
+		PercentilePlotWanted = CInt(PanelObjects(64).V(0))
+		TransformedScatterWanted = CInt(PanelObjects(65).V(0))
 
 
 		PreviewBuilder.TrendLine = CInt(PanelObjects(126).V(0))
 		PreviewBuilder.ResidLine = CInt(PanelObjects(127).V(0))
-		Call ListSamples.LoadDefaultSizes(Depth, 0)
+		Call ListSamples.LoadDefaultSizes(VarNameMode, 0)
 
 
 		CensorRegion.CLAlpha = SpecialFunctions.ToDouble2(PanelObjects(8).V(0))
 		' Shows confidence as a percent: a CLAlpha of 0.05 gives 95.
-		Description = Strings.Format(100 * (1 - CensorRegion.CLAlpha), StringTable.ReadString(921559))
+		ConfidencePercent = Strings.Format(100 * (1 - CensorRegion.CLAlpha), StringTable.ReadString(921559))
 
-		Phase = CInt(PanelObjects(19).V(0))
+		PrintMode = CInt(PanelObjects(19).V(0))
 		' A panel value of 1 maps to 0, and any other value maps to 2.
-		If Phase = 1 Then
-			Phase = 0
+		If PrintMode = 1 Then
+			PrintMode = 0
 		Else
-			Phase = 2
+			PrintMode = 2
 		End If
 
 		'Load Sts 
@@ -217,7 +217,7 @@ Partial Friend NotInheritable Class CensorSummaryReport
 		ReDim Values(Status)
 		Code = 0
 		For RightIndex = 1 To Status
-			Aliases(RightIndex) = ProcDataHelpers.GetVarDisplayName(Factors(RightIndex), Depth, 0)
+			Aliases(RightIndex) = ProcDataHelpers.GetVarDisplayName(Factors(RightIndex), VarNameMode, 0)
 			Values(RightIndex) = Factors(RightIndex).Var.Clone
 			' The variable chosen in panel slot 3 is given Text type in the copied list. Width
 			' holds its position in Factors.

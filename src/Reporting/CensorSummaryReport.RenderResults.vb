@@ -14,7 +14,7 @@ Partial Friend NotInheritable Class CensorSummaryReport
 			'======================================================
 
 			AutoReportModule.Invoke(StringTable.ReadString(822346), 0, StringTable.ReadString(822346), 0, StringTable.ReadString(130270), 0, "", 0, StringTable.ReadString(825929), 0, StringTable.ReadString(85551), 0, StringTable.ReadString(85614), 0, HeSettings)
-			AutoReportModule.Invoke(StringTable.ReadString(397575), 0, StringTable.ReadString(837840), 0, StringTable.ReadString(294830), 0, StringTable.ReadString(190554), 0, StringTable.ReadString(825938), 0, Description & StringTable.ReadString(938636), 0, Description & StringTable.ReadString(938636), 0, HeSettings)
+			AutoReportModule.Invoke(StringTable.ReadString(397575), 0, StringTable.ReadString(837840), 0, StringTable.ReadString(294830), 0, StringTable.ReadString(190554), 0, StringTable.ReadString(825938), 0, ConfidencePercent & StringTable.ReadString(938636), 0, ConfidencePercent & StringTable.ReadString(938636), 0, HeSettings)
 
 			' Halving CLAlpha gives a two-sided critical value, e.g. CLAlpha 0.05 gives 0.025 and
 			' RangeStart of about 1.96; Abs makes it positive whichever tail the quantile returns.
@@ -47,7 +47,7 @@ Partial Friend NotInheritable Class CensorSummaryReport
 					Extras(7) = MarginLeft + RangeStart * TickSpacingY
 				End If
 
-				AutoReportModule.AppendValues(Extras(1), 0, Extras(2), Phase, Extras(3), Phase, Extras(4), Phase, Extras(5), Phase, Extras(6), Phase, Extras(7), Phase, HeSettings, "", 0)
+				AutoReportModule.AppendValues(Extras(1), 0, Extras(2), PrintMode, Extras(3), PrintMode, Extras(4), PrintMode, Extras(5), PrintMode, Extras(6), PrintMode, Extras(7), PrintMode, HeSettings, "", 0)
 			Next RightIndex
 
 
@@ -85,7 +85,7 @@ Partial Friend NotInheritable Class CensorSummaryReport
 							AxisMinX = AxisMaxX
 						End If
 					End If
-					AutoReportModule.AppendValues(Extras(1), 0, Extras(2), Phase, Extras(3), Phase, Extras(4), Phase, Extras(5), Phase, Extras(6), Phase, Extras(7), Phase, HeSettings, "", 0)
+					AutoReportModule.AppendValues(Extras(1), 0, Extras(2), PrintMode, Extras(3), PrintMode, Extras(4), PrintMode, Extras(5), PrintMode, Extras(6), PrintMode, Extras(7), PrintMode, HeSettings, "", 0)
 
 					If CensorRegion.distribution = 8 Then
 
@@ -115,7 +115,7 @@ Partial Friend NotInheritable Class CensorSummaryReport
 								End If
 							End If
 						End If
-						AutoReportModule.AppendValues(Extras(1), 0, Extras(2), Phase, Extras(3), Phase, Extras(4), Phase, Extras(5), Phase, Extras(6), Phase, Extras(7), Phase, HeSettings, "", 0)
+						AutoReportModule.AppendValues(Extras(1), 0, Extras(2), PrintMode, Extras(3), PrintMode, Extras(4), PrintMode, Extras(5), PrintMode, Extras(6), PrintMode, Extras(7), PrintMode, HeSettings, "", 0)
 					End If
 				Case 1, 2, 3, 6, 7
 
@@ -139,7 +139,7 @@ Partial Friend NotInheritable Class CensorSummaryReport
 
 						End If
 					End If
-					AutoReportModule.AppendValues(Extras(1), 0, Extras(2), Phase, Extras(3), Phase, Extras(4), Phase, Extras(5), Phase, Extras(6), Phase, Extras(7), Phase, HeSettings, "", 0)
+					AutoReportModule.AppendValues(Extras(1), 0, Extras(2), PrintMode, Extras(3), PrintMode, Extras(4), PrintMode, Extras(5), PrintMode, Extras(6), PrintMode, Extras(7), PrintMode, HeSettings, "", 0)
 				Case 9
 
 					'L1 Observed
@@ -161,7 +161,7 @@ Partial Friend NotInheritable Class CensorSummaryReport
 							End If
 						End If
 					End If
-					AutoReportModule.AppendValues(Extras(1), 0, Extras(2), Phase, Extras(3), Phase, Extras(4), Phase, Extras(5), Phase, Extras(6), Phase, Extras(7), Phase, HeSettings, "", 0)
+					AutoReportModule.AppendValues(Extras(1), 0, Extras(2), PrintMode, Extras(3), PrintMode, Extras(4), PrintMode, Extras(5), PrintMode, Extras(6), PrintMode, Extras(7), PrintMode, HeSettings, "", 0)
 
 					ReDim Extras(7)
 					Extras(1) = StringTable.ReadString(106504)
@@ -185,18 +185,18 @@ Partial Friend NotInheritable Class CensorSummaryReport
 							End If
 						End If
 					End If
-					AutoReportModule.AppendValues(Extras(1), 0, Extras(2), Phase, Extras(3), Phase, Extras(4), Phase, Extras(5), Phase, Extras(6), Phase, Extras(7), Phase, HeSettings, "", 0)
+					AutoReportModule.AppendValues(Extras(1), 0, Extras(2), PrintMode, Extras(3), PrintMode, Extras(4), PrintMode, Extras(5), PrintMode, Extras(6), PrintMode, Extras(7), PrintMode, HeSettings, "", 0)
 			End Select
 
 			'Reports
 			AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(955025), 0, HeSettings, 0)
 			AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(295317), 0, HeSettings, 0)
 
-			AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(653860), 0, ListSamples.FormatNumberValue(CensorRegion.RSquared, StringTable.ReadString(917582)), Phase, HeSettings, 0)
+			AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(653860), 0, ListSamples.FormatNumberValue(CensorRegion.RSquared, StringTable.ReadString(917582)), PrintMode, HeSettings, 0)
 
-			AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(938607), 0, CensorRegion.LogLikelihood, Phase, HeSettings, 0)
+			AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(938607), 0, CensorRegion.LogLikelihood, PrintMode, HeSettings, 0)
 
-			AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(835720), 0, CensorRegion.iter, Phase, HeSettings, 0)
+			AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(835720), 0, CensorRegion.iter, PrintMode, HeSettings, 0)
 
 			AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(295317), 0, HeSettings, 0)
 

@@ -6,7 +6,7 @@ Partial Friend NotInheritable Class CensorSummaryReport
         AutoReportModule.SetReportTitleOnly(Headers(86), 0, HeSettings)
         AutoReportModule.ApplyRulerJustifications(_rulers(9), HeSettings)
         AutoReportModule.Invoke("", 0, "", 0, "", 0, StringTable.ReadString(869781), 0, StringTable.ReadString(85551), 0, StringTable.ReadString(85614), 0, HeSettings)
-        AutoReportModule.Invoke(StringTable.ReadString(525881), 0, Aliases(2), 0, StringTable.ReadString(148695), 0, Aliases(1), 0, Description + StringTable.ReadString(938636), 0, Description + StringTable.ReadString(938636), 0, HeSettings)
+        AutoReportModule.Invoke(StringTable.ReadString(525881), 0, Aliases(2), 0, StringTable.ReadString(148695), 0, Aliases(1), 0, ConfidencePercent + StringTable.ReadString(938636), 0, ConfidencePercent + StringTable.ReadString(938636), 0, HeSettings)
         ' Cleared once only. Each group rewrites entries 1 to Nx1, and each percentile rewrites
         ' entry Limit. Any entries in between stay zero.
         ReDim Upper(Limit)
@@ -14,9 +14,9 @@ Partial Friend NotInheritable Class CensorSummaryReport
         ' CLAlpha 0.05 gives about 1.96.
         RangeStart = Math.Abs(DistributionFunctions.NormalQuantile(CensorRegion.CLAlpha / 2.0#))
         For Layer = 1 To Order
-            ' A group is reported when Rows is 0. That is always the case when Level is not 1.
+            ' A group is reported when Rows is 0. That is always the case when ConfidenceReportWanted is not 1.
             ' Otherwise it happens only when its coefficient holds the -1.7E+308 marker.
-            If Level = 1 Then
+            If ConfidenceReportWanted = 1 Then
                 If Coefficients(Layer) = -1.7E+308 Then
                     Rows = 0
                 Else
@@ -108,7 +108,7 @@ Partial Friend NotInheritable Class CensorSummaryReport
                     Extras(4) = ListSamples.FormatNumberValue(Rotation, Suffix)
                     Extras(5) = ListSamples.FormatNumberValue(Scale, Suffix)
                     Extras(6) = ListSamples.FormatNumberValue(TitleOffset, Suffix)
-                    AutoReportModule.AppendValues(Extras(1), Phase, Extras(2), Phase, Extras(3), Phase, Extras(4), Phase, Extras(5), Phase, Extras(6), Phase, HeSettings, "", 0)
+                    AutoReportModule.AppendValues(Extras(1), PrintMode, Extras(2), PrintMode, Extras(3), PrintMode, Extras(4), PrintMode, Extras(5), PrintMode, Extras(6), PrintMode, HeSettings, "", 0)
                 Next RightIndex
             End If
         Next Layer
@@ -122,7 +122,7 @@ Partial Friend NotInheritable Class CensorSummaryReport
         Call MatrixPrintHelpers.ResetPrintOptions(PrintFormat)
         PrintFormat.Page = HeSettings.Ptt
         PrintFormat.SectionTitle = Headers(87)
-        PrintFormat.Dbl = Phase
+        PrintFormat.Dbl = PrintMode
         For RightIndex = 1 To 6
             PrintFormat.ColFormat(RightIndex) = ""
         Next RightIndex

@@ -26,7 +26,7 @@ Partial Friend NotInheritable Class CensorSummaryReport
         If PT.NumRows > 60000 Then Exit Sub
 
         PT.Formtype = ZENDEZO.Enums._FormType.ScatPlotFrm1
-        PT.VariableLabels = Depth
+        PT.VariableLabels = VarNameMode
         PT.EditInteractive = PanelObjects(135).V(0)
         PT.Overlay = 0
 
@@ -329,13 +329,13 @@ Partial Friend NotInheritable Class CensorSummaryReport
             ' Extras(4) is written before Extras(3) so that the values line up with the column
             ' headings written above.
             AutoReportModule.AppendValues(
-            Extras(1), Phase,
-            Extras(2), Phase,
-            Extras(4), Phase,
-            Extras(3), Phase,
-            Extras(5), Phase,
-            Extras(6), Phase,
-            Extras(7), Phase,
+            Extras(1), PrintMode,
+            Extras(2), PrintMode,
+            Extras(4), PrintMode,
+            Extras(3), PrintMode,
+            Extras(5), PrintMode,
+            Extras(6), PrintMode,
+            Extras(7), PrintMode,
             HeSettings, "", 0)
         Next
 

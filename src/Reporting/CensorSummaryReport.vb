@@ -86,22 +86,22 @@ Partial Friend NotInheritable Class CensorSummaryReport
    Dim Version As Integer
    Dim Title As String
    Dim Status As Integer
-   Dim Phase As Integer
-   Dim Description As String
-   Dim Depth As Integer
+   Dim PrintMode As Integer
+   Dim ConfidencePercent As String
+   Dim VarNameMode As Integer
 
 
-   Dim Marker As Integer
-   Dim Sample As Integer
-   Dim Round As Integer
-   Dim Channel As Integer
-   Dim Iteration As Integer
-   Dim Level As Integer
-   Dim Anchor As Integer
-   Dim Shift As Integer
-   Dim Multiplier As Integer
+   Dim TransformedScatterWanted As Integer
+   Dim PercentilePlotWanted As Integer
+   Dim StressPlotWanted As Integer
+   Dim RawScatterWanted As Integer
+   Dim ResultTableWanted As Integer
+   Dim ConfidenceReportWanted As Integer
+   Dim ResultsWanted As Integer
+   Dim ParameterReportWanted As Integer
+   Dim PrintTableWanted As Integer
 
-   Dim Bias As Integer
+   Dim SummaryWanted As Integer
    Dim Ratio As Double
    Dim Prefix As String
 
