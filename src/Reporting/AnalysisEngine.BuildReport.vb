@@ -30,11 +30,11 @@ Partial Friend NotInheritable Class AnalysisEngine
 
 					' A link of zero or less means no related variable, so slot 3 stays empty.
 					If Links(ColumnPos) > 0 Then
-						Buffer(3) = Names(Links(ColumnPos), 0)
+						Buffer(3) = TermNames(Links(ColumnPos), 0)
 					End If
 				End If
 
-				Buffer(1) = Names(ColumnPos, 0)
+				Buffer(1) = TermNames(ColumnPos, 0)
 
 				If Len(Buffer(1)) = 1 And ColumnPos < ErrorTerm Then
 					' The prefix is taken before the late call, so it uses the name as read.

@@ -64,7 +64,7 @@ Partial Friend NotInheritable Class AnalysisEngine
             CollectFixedFactors()
             If Len(ErrorMessage) > 0 Then GoTo ErrorFound
             PatternTables.BuildTables(Data.ColumnIndex, ExtraFactor, Data.StartIndex, ErrorTerm, _
-                         Grid, Names, FixedFactors, _
+                         Grid, TermNames, FixedFactors, _
                          TermDF, Variables)
             ' In list-only mode, the term list is stored in panel object 132 and its control, a
             ' notice is shown, and the loop ends. With TermListOnly = 1, the section list and output-view
@@ -80,7 +80,7 @@ Partial Friend NotInheritable Class AnalysisEngine
             If Len(ErrorMessage) > 0 Then GoTo ErrorFound
             ChartHelpers.PollForCancel()
             PatternTables.BuildNames(Data, Variables, ErrorTerm, ExtraFactor, _
-                       Included, Names, Messages, IsRequired, _
+                       Included, TermNames, Messages, IsRequired, _
                        Grid)
             PrepareData()
             If Len(ErrorMessage) > 0 Then GoTo ErrorFound

@@ -96,7 +96,7 @@ Partial Friend NotInheritable Class AnalysisEngine
     Private Sub BuildNameList()
         ModelString = ""
         For [Loop] = 1 To Data.StartIndex
-            Remark = Names([Loop], 0)
+            Remark = TermNames([Loop], 0)
             If [Loop] < Data.StartIndex Then Remark = Remark & StringTable.ReadString(393449)
             ModelString = ModelString & Remark
         Next
@@ -126,13 +126,13 @@ Partial Friend NotInheritable Class AnalysisEngine
                     ' name of length 4 is included.
                     Pos = SpecialFunctions.ParseDouble(firstChar)
                     For ColumnPos = 1 To Data.StartIndex
-                        If InStr(Names(ColumnPos, 0), StringTable.ReadString(37525)) = 0 Then
-                            If Len(Names(ColumnPos, 0)) <= Pos Then
+                        If InStr(TermNames(ColumnPos, 0), StringTable.ReadString(37525)) = 0 Then
+                            If Len(TermNames(ColumnPos, 0)) <= Pos Then
                                 Included(ColumnPos) = 1
                                 IncludedCount = IncludedCount + 1
                             End If
                         Else
-                            If Len(Names(ColumnPos, 0)) <= Pos + 2 Then
+                            If Len(TermNames(ColumnPos, 0)) <= Pos + 2 Then
                                 Included(ColumnPos) = 1
                                 IncludedCount = IncludedCount + 1
                             End If
@@ -157,7 +157,7 @@ Partial Friend NotInheritable Class AnalysisEngine
                         If CurrentToken = StringTable.ReadString(393449) Or ColumnPos = WordLength Then
                             'evaluates everytime a space is found.
                             For CharIndex = 1 To ErrorTerm
-                                If Word = Names(CharIndex, 0) Then
+                                If Word = TermNames(CharIndex, 0) Then
                                      'if substring in between 2 spaces is a variable.
                                     Included(CharIndex) = 1 'splits subsript into different terms.
                                     CharIndex = ErrorTerm + 10
@@ -196,7 +196,7 @@ Partial Friend NotInheritable Class AnalysisEngine
         ' from the ReDim.
         For ColumnPos = 1 To Data.StartIndex
             If UsedFlags(ColumnPos) = 1 Then
-                PatternTables.ResolveLabel(ColumnPos, ErrorTerm, Messages, Names, Links(ColumnPos), Heading)
+                PatternTables.ResolveLabel(ColumnPos, ErrorTerm, Messages, TermNames, Links(ColumnPos), Heading)
             End If
         Next ColumnPos
     End Sub

@@ -174,14 +174,14 @@ Namespace Reporting
             For [Loop] = 1 To Data.TermCount
                 ' Terms containing the ReadString(37525) marker are not parsed and keep whatever
                 ' TermDF already holds.
-                If InStr(Names([Loop], 0), StringTable.ReadString(37525)) = 0 Then
-                    RowStart = Len(Names([Loop], 0))
+                If InStr(TermNames([Loop], 0), StringTable.ReadString(37525)) = 0 Then
+                    RowStart = Len(TermNames([Loop], 0))
                     K = 0
                     ColumnPos = 1
                     ColLevel = 1
                     Do
                         K += 1
-                        Remark = Mid(Names([Loop], 0), K, 1)
+                        Remark = Mid(TermNames([Loop], 0), K, 1)
                         Select Case Remark
                             Case StringTable.ReadString(37525)
                                 ColumnPos = 0

@@ -15,7 +15,7 @@ Namespace Reporting
                 ' squares instead of design columns.
                 UsedFlags([Loop]) = Included([Loop])
                 If Included([Loop]) = 1 Then
-                    If InStr(Names([Loop], 0), StringTable.ReadString(37525)) > 0 Then
+                    If InStr(TermNames([Loop], 0), StringTable.ReadString(37525)) > 0 Then
                         Included([Loop]) = 0
                     Else
                         TermColumnCount = TermColumnCount + TermDF([Loop])
@@ -87,7 +87,7 @@ Namespace Reporting
 
                     For [Loop] = 1 To Data.TermCount
                         If Included([Loop]) = 1 Then
-                            WordLength = Len(Names([Loop], 0))
+                            WordLength = Len(TermNames([Loop], 0))
                             ColLevel = TermDF([Loop])
                             For ColumnPos = 1 To ColLevel
                                 Position = Position + 1
@@ -106,7 +106,7 @@ Namespace Reporting
                                     ' entries, and each named factor needs at least two levels,
                                     ' because Divisor is zero for a one-level factor and Mod then
                                     ' throws.
-                                    Code2 = Asc(Mid(Names([Loop], 0), CharIndex, 1)) - 64
+                                    Code2 = Asc(Mid(TermNames([Loop], 0), CharIndex, 1)) - 64
                                     Divisor = LevelsPerFactor(Code2) - 1
                                     Remainder = Numerator Mod Divisor
                                     If Exponents(Code2) = LevelsPerFactor(Code2) Then
@@ -175,14 +175,14 @@ Namespace Reporting
 
                         For [Loop] = 1 To Data.TermCount
                             If Included([Loop]) = 1 Then
-                                WordLength = Len(Names([Loop], 0))
+                                WordLength = Len(TermNames([Loop], 0))
                                 ColLevel = TermDF([Loop])
                                 For ColumnPos = 1 To ColLevel
                                     Position = Position + 1
                                     Term = 1.0
                                     Numerator = ColumnPos - 1
                                     For CharIndex = 1 To WordLength
-                                        Code2 = Asc(Mid(Names([Loop], 0), CharIndex, 1)) - 64
+                                        Code2 = Asc(Mid(TermNames([Loop], 0), CharIndex, 1)) - 64
                                         Divisor = LevelsPerFactor(Code2) - 1
                                         Remainder = Numerator Mod Divisor
                                         If Exponents(Code2) = LevelsPerFactor(Code2) Then
@@ -306,12 +306,12 @@ Namespace Reporting
                             StyleMapper.AppendLine(Panel.RichTextBox_Notes, StringTable.ReadString(920971) & Cursor)
                             If Cursor <= Data.TermCount Then
                                 ChartHelpers.PollForCancel()
-                                LevelMax = InStr(Names(Cursor, 0), StringTable.ReadString(37525)) - 1
+                                LevelMax = InStr(TermNames(Cursor, 0), StringTable.ReadString(37525)) - 1
                                 ReDim CharCodes(LevelMax)
                                 ReDim LevelSizes(LevelMax)
                                 CellProduct = 1.0
                                 For K = 1 To LevelMax
-                                    CharCodes(K) = Asc(Mid(Names(Cursor, 0), K, 1)) - 64
+                                    CharCodes(K) = Asc(Mid(TermNames(Cursor, 0), K, 1)) - 64
                                     CellProduct *= LevelsPerFactor(CharCodes(K))
                                     LevelSizes(K) = LevelsPerFactor(CharCodes(K))
                                 Next
@@ -390,9 +390,9 @@ Namespace Reporting
                             For [Loop] = 1 To Cursor - 1
                                 If UsedFlags([Loop]) > 0 Then
                                     FoundFlag = 1
-                                    WordLen = Len(Names([Loop], 0))
+                                    WordLen = Len(TermNames([Loop], 0))
                                     For ColumnPos = 1 To WordLen
-                                        If InStr(Names(Cursor, 0), Mid(Names([Loop], 0), ColumnPos, 1)) = 0 Then
+                                        If InStr(TermNames(Cursor, 0), Mid(TermNames([Loop], 0), ColumnPos, 1)) = 0 Then
                                             ' Setting the loop variable to its limit ends the
                                             ' letter scan early. One missing letter means the
                                             ' earlier term is not contained in this one.

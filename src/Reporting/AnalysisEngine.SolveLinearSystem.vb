@@ -81,7 +81,7 @@ Namespace Reporting
                 ' on to an unmarked Target are not passed on again.
                 If groupMarks(Group) = 1 Then
                     For [Loop] = 1 To Data.StartIndex
-                        Word = Names([Loop], 0)
+                        Word = TermNames([Loop], 0)
                         If Included([Loop]) = 1 Then
                             WordLength = Len(Word)
                             ReDim Levels2(Data.ColumnIndex)
@@ -137,7 +137,7 @@ Namespace Reporting
             Next
             For [Loop] = 1 To Data.StartIndex
                 If Included([Loop]) = 1 Then
-                    WordLength = Len(Names([Loop], 0))
+                    WordLength = Len(TermNames([Loop], 0))
                     ColLevel = TermDF([Loop])
                     For ColumnPos = 1 To ColLevel
                         Position = Position + 1
@@ -152,7 +152,7 @@ Namespace Reporting
                         ' single level makes Divisor zero, and Mod then throws
                         ' DivideByZeroException.
                         For CharIndex = 1 To WordLength
-                            Code2 = Asc(Mid(Names([Loop], 0), CharIndex, 1)) - 64
+                            Code2 = Asc(Mid(TermNames([Loop], 0), CharIndex, 1)) - 64
                             Divisor = LevelsPerFactor(Code2) - 1
                             Remainder = (Numerator Mod Divisor)
                             ' The group's last level codes -1 and the level matching this digit
@@ -205,7 +205,7 @@ Namespace Reporting
             For Pos = 1 To ColumnNo
                 For [Loop] = 1 To Data.StartIndex 'Factors.
                     ' Data.Depth holds the current term's letter count while MakeMeansPlot runs.
-                    Data.Depth = Len(Names([Loop], 0))
+                    Data.Depth = Len(TermNames([Loop], 0))
                     If Data.Depth = Pos And Included([Loop]) = 1 Then
                         If Pos = 1 Then
                             Height = 1

@@ -85,7 +85,7 @@ Partial Friend NotInheritable Class AnalysisEngine
                     WriteHeader()
                 End If
                 ReDim Buffer(7)
-                CurrentToken = Names(ColumnPos, 0)
+                CurrentToken = TermNames(ColumnPos, 0)
                 ColLevel = TermDF(ColumnPos)
                 ' Both branches use the token's first character as a 1-based index into Variables,
                 ' e.g. "C" (65 + 2 = 67) gives 67 - 64 = 3.

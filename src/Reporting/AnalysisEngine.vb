@@ -251,7 +251,7 @@ Partial Friend NotInheritable Class AnalysisEngine
     ''' Two-dimensional arrays declared this way are Nothing until ReDim gives both bounds, and
     ''' ReDim Preserve may change only the last dimension.
     ''' </summary>
-    Private Names(,) As String 'Listing names.
+    Private TermNames(,) As String 'Term names, one letter per factor in the term.
     Private Grid(,) As Integer 'Indexes the entire design matrix
     Private Exponents2() As Integer 'Returns indexes of the best mrx0 possible indexes
     Private Shape() As Integer 'A Variable Name Record
