@@ -42,11 +42,11 @@ Namespace Reporting
             Next
             ' A setting of 1 maps to 0 and anything else maps to 2. The result is used by both
             ' digit patterns below.
-            ZeroTag = CInt(Panels(353).V(0))
-            If ZeroTag = 1 Then
-                ZeroTag = 0
+            ValuePrecision = CInt(Panels(353).V(0))
+            If ValuePrecision = 1 Then
+                ValuePrecision = 0
             Else
-                ZeroTag = 2
+                ValuePrecision = 2
             End If
 
             Data.DefaultSpec0 = CStr(Panels(366).V(0))
@@ -54,8 +54,8 @@ Namespace Reporting
             Data.DefaultSpec2 = CStr(Panels(368).V(0))
             LastIndex = SpecParser.ParseSingleIndex(1, Panels(1).V(0))
             TargetName = ProcDataHelpers.FormatValueLabel(GlobalSettings.PrimaryFontInfo, 0, 0, LastIndex)
-            PercentFormat = ListSamples.BuildDigitPattern(Panels(352).V(0), ZeroTag)
-            NumberFormat = ListSamples.BuildDigitPattern(Panels(354).V(0), ZeroTag)
+            PercentFormat = ListSamples.BuildDigitPattern(Panels(352).V(0), ValuePrecision)
+            NumberFormat = ListSamples.BuildDigitPattern(Panels(354).V(0), ValuePrecision)
             ErrorLimit = CDbl(Panels(351).V(0))
             Data.CriterionFraction = SpecialFunctions.ToDouble2(Panels(412).V(0)) / 100.0
 
@@ -112,19 +112,19 @@ Namespace Reporting
             ' MaxBeta, DispersionFromOne and MinBeta must lie in [1E-9, 1000], and StartHold in
             ' [0, 100]. The first failing check decides the message shown.
             If Data.MaxBeta < 1.0E-9 Or Data.MaxBeta > 1000.0 Then
-                SourceName = GlobalSettings.UpdateMessages(578)
+                ErrorMessage = GlobalSettings.UpdateMessages(578)
                 GoTo L4
             End If
             If Data.DispersionFromOne < 1.0E-9 Or Data.DispersionFromOne > 1000.0 Then
-                SourceName = GlobalSettings.UpdateMessages(579)
+                ErrorMessage = GlobalSettings.UpdateMessages(579)
                 GoTo L4
             End If
             If Data.MinBeta < 1.0E-9 Or Data.MinBeta > 1000.0 Then
-                SourceName = GlobalSettings.UpdateMessages(580)
+                ErrorMessage = GlobalSettings.UpdateMessages(580)
                 GoTo L4
             End If
             If Data.StartHold < 0.0 Or Data.StartHold > 100.0 Then
-                SourceName = GlobalSettings.UpdateMessages(581)
+                ErrorMessage = GlobalSettings.UpdateMessages(581)
                 GoTo L4
             End If
 
@@ -248,7 +248,7 @@ Namespace Reporting
             Rows = Columns
             Data.NumRegressors = Columns
             If Columns = 0 Then
-                SourceName = StringTable.ReadString(1143480)
+                ErrorMessage = StringTable.ReadString(1143480)
                 GoTo L4
             End If
             ' Only the first factor of the dependent variable is used. It is appended after all
@@ -281,7 +281,7 @@ Namespace Reporting
             ChartHelpers.PollForCancel()
 
             If Data.NumSample <= Data.NumRegressors Then
-                SourceName = StringTable.ReadString(1143543)
+                ErrorMessage = StringTable.ReadString(1143543)
                 GoTo L4
             End If
             ReDim Matrix(Data.NumRegressors, Data.NumSample)
@@ -342,7 +342,7 @@ Namespace Reporting
             ' There must be more kept rows than terms, the response included. The same test ran on
             ' the raw row count before filtering.
             If RowIndex <= Data.NumRegressors Then
-                SourceName = StringTable.ReadString(1143843)
+                ErrorMessage = StringTable.ReadString(1143843)
                 GoTo L4
             End If
             ' From here only the first RowIndex entries of Matrix and FullStr are meaningful. The
@@ -450,7 +450,7 @@ Namespace Reporting
 
             NonlinearSolver.RunConstrainedFit(Data, OwnerPanel, Matrix, SecondaryValues, Labels, LabelPrefix)
 
-            If Len(Data.Notes) > 0 Then SourceName = Data.Notes : GoTo L4
+            If Len(Data.Notes) > 0 Then ErrorMessage = Data.Notes : GoTo L4
 
             ' Criterion 0 takes its best value straight from the fit. Every other criterion runs
             ' the search iterations.
@@ -600,14 +600,14 @@ L3:
             Cursor.Current = Cursors.Default
             SeriesModule.ShowErrorMessage()
             Resume L1
-' L4 shows the spec-format message when ParameterCount is 15, and SourceName otherwise.
+' L4 shows the spec-format message when ParameterCount is 15, and ErrorMessage otherwise.
 L4:
             Cursor.Current = Cursors.Default
             If ParameterCount = 15 Then
                 SeriesModule.ShowFatalMessage(StringTable.ReadString(1144263) & FileName)
                 GoTo L1
             End If
-            SeriesModule.ShowFatalMessage(SourceName)
+            SeriesModule.ShowFatalMessage(ErrorMessage)
             GoTo L1
         End Sub
 

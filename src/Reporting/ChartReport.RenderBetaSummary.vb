@@ -13,8 +13,8 @@ Partial Friend NotInheritable Class ChartReport
         AutoReportModule.AppendValues(StringTable.ReadString(1144898), 0, Data.Label29 & StringTable.ReadString(49839) & Data.Caption & StringTable.ReadString(37224), 0, ChartSettingsState, "", 0)
 
         Dim tempText1 As String = StringTable.ReadString(1144933) & Data.Caption
-        AutoReportModule.AppendValues(tempText1, 0, ListSamples.FormatNumberValue(Data.LowerBound4, PercentFormat), ZeroTag, ChartSettingsState, "", 0)
-        AutoReportModule.AppendValues(StringTable.ReadString(1144964), 0, Data.Slope, ZeroTag, ChartSettingsState, "", 0)
+        AutoReportModule.AppendValues(tempText1, 0, ListSamples.FormatNumberValue(Data.LowerBound4, PercentFormat), ValuePrecision, ChartSettingsState, "", 0)
+        AutoReportModule.AppendValues(StringTable.ReadString(1144964), 0, Data.Slope, ValuePrecision, ChartSettingsState, "", 0)
         AutoReportModule.AppendValues(StringTable.ReadString(1145017), 0, ExportFlag, 0, ChartSettingsState, "", 0)
         AutoReportModule.AppendRow(ChartSettingsState)
         AutoReportModule.AppendValues(StringTable.ReadString(1145054), 0, Data.Dimension, 0, ChartSettingsState, "", 0)
@@ -66,7 +66,7 @@ Partial Friend NotInheritable Class ChartReport
                 ' with upper 1.0E+9 gives "0", the separator, then the unbounded text.
                 UpperBoundValue = LowerBoundValue & StringTable.ReadString(946523) & UpperBoundValue
 
-                AutoReportModule.AppendValues(.BetaName, 0, .Name, 0, .XVar.VarNameLabel, 0, .Beta, ZeroTag, .StartValue, ZeroTag, UpperBoundValue, ZeroTag, ChartSettingsState, "", 0)
+                AutoReportModule.AppendValues(.BetaName, 0, .Name, 0, .XVar.VarNameLabel, 0, .Beta, ValuePrecision, .StartValue, ValuePrecision, UpperBoundValue, ValuePrecision, ChartSettingsState, "", 0)
             End With
         Next
 

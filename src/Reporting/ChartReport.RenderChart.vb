@@ -27,7 +27,7 @@ Namespace Reporting
                     HeaderPending = 1
                 End If
                 ' Values is indexed by lag and must hold MaxLag + 1 entries.
-                AutoReportModule.AppendValues(LoopIndex, 0, Values(LoopIndex), ZeroTag, ChartSettingsState, "", 0)
+                AutoReportModule.AppendValues(LoopIndex, 0, Values(LoopIndex), ValuePrecision, ChartSettingsState, "", 0)
                 ' Past lag 5 the step widens, so long series print sparse rows: lags 0 to 5 one by
                 ' one, then every 5 up to 50, every 10 up to 100, every 20 up to 200, then every
                 ' 50.
@@ -64,7 +64,7 @@ Namespace Reporting
                     AutoReportModule.Invoke(StringTable.ReadString(834490), 0, StringTable.ReadString(1144615), 0, StringTable.ReadString(1144644), 0, ChartSettingsState)
                     HeaderPending = 1
                 End If
-                AutoReportModule.AppendValues(LoopIndex, 0, SecondaryValues(LoopIndex), ZeroTag, StringTable.ReadString(984754) & Labels(LoopIndex), 0, ChartSettingsState, "", 0)
+                AutoReportModule.AppendValues(LoopIndex, 0, SecondaryValues(LoopIndex), ValuePrecision, StringTable.ReadString(984754) & Labels(LoopIndex), 0, ChartSettingsState, "", 0)
             Next
             AutoReportModule.AddBottomInfo1Parts(LabelPrefix, 0, ChartSettingsState, 0)
             ' The prefix is added to the footer once and then cleared so a later table does not
@@ -155,7 +155,7 @@ Namespace Reporting
                     ' value exists.
                     If Expected(CurrentRow) = -1.7E+308 And Observed(CurrentRow) <> -1.7E+308 Then
                         RowValues(2) = ListSamples.FormatNumberValue(Observed(CurrentRow), NumberFormat)
-                        AutoReportModule.AppendValues(RowValues(1), 0, RowValues(2), ZeroTag, ChartSettingsState, "", 0)
+                        AutoReportModule.AppendValues(RowValues(1), 0, RowValues(2), ValuePrecision, ChartSettingsState, "", 0)
                     End If
                 Else
                     RowValues(2) = ListSamples.FormatNumberValue(Matrix(Data.Dimension, CurrentRow), NumberFormat)
@@ -187,7 +187,7 @@ Namespace Reporting
                         AdjustedRatio = -1.7E+308
                     End If
                     If ChangeFlag = 1 Then
-                        AutoReportModule.AppendValues(RowValues(1), 0, RowValues(2), ZeroTag, RowValues(3), ZeroTag, RowValues(4), ZeroTag, RowValues(5), ZeroTag, RowValues(6), ZeroTag, ChartSettingsState, "", 0)
+                        AutoReportModule.AppendValues(RowValues(1), 0, RowValues(2), ValuePrecision, RowValues(3), ValuePrecision, RowValues(4), ValuePrecision, RowValues(5), ValuePrecision, RowValues(6), ValuePrecision, ChartSettingsState, "", 0)
                     End If
                 End If
             Next

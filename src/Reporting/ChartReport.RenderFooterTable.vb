@@ -31,7 +31,7 @@ Partial Friend NotInheritable Class ChartReport
 			RowValues(LoopIndex) = Coefficients(LoopIndex).Dof
 		Next
 
-		AutoReportModule.AppendValues(StringTable.ReadString(1145896), 0, RowValues(0), ZeroTag, RowValues(1), ZeroTag, RowValues(2), ZeroTag, RowValues(3), ZeroTag, ChartSettingsState, "", 0)
+		AutoReportModule.AppendValues(StringTable.ReadString(1145896), 0, RowValues(0), ValuePrecision, RowValues(1), ValuePrecision, RowValues(2), ValuePrecision, RowValues(3), ValuePrecision, ChartSettingsState, "", 0)
 
 		' Columns 0 and 1 use NumberFormat and columns 2 and 3 use PercentFormat. Every row
 		' through Covariance follows this split, so it must stay aligned with the column titles.
@@ -39,7 +39,7 @@ Partial Friend NotInheritable Class ChartReport
 		RowValues(1) = ListSamples.FormatNumberValue(Coefficients(1).LowBound, NumberFormat)
 		RowValues(2) = ListSamples.FormatNumberValue(Coefficients(2).LowBound, PercentFormat)
 		RowValues(3) = ListSamples.FormatNumberValue(Coefficients(3).LowBound, PercentFormat)
-		AutoReportModule.AppendValues(StringTable.ReadString(207229), 0, RowValues(0), ZeroTag, RowValues(1), ZeroTag, RowValues(2), ZeroTag, RowValues(3), ZeroTag, ChartSettingsState, "", 0)
+		AutoReportModule.AppendValues(StringTable.ReadString(207229), 0, RowValues(0), ValuePrecision, RowValues(1), ValuePrecision, RowValues(2), ValuePrecision, RowValues(3), ValuePrecision, ChartSettingsState, "", 0)
 
 		' AppendRow calls split the statistics into groups. Moving one changes where the groups
 		' break.
@@ -49,31 +49,31 @@ Partial Friend NotInheritable Class ChartReport
 		RowValues(1) = ListSamples.FormatNumberValue(Coefficients(1).SumResidSq, NumberFormat)
 		RowValues(2) = ListSamples.FormatNumberValue(Coefficients(2).SumResidSq, PercentFormat)
 		RowValues(3) = ListSamples.FormatNumberValue(Coefficients(3).SumResidSq, PercentFormat)
-		AutoReportModule.AppendValues(StringTable.ReadString(83264), 0, RowValues(0), ZeroTag, RowValues(1), ZeroTag, RowValues(2), ZeroTag, RowValues(3), ZeroTag, ChartSettingsState, "", 0)
+		AutoReportModule.AppendValues(StringTable.ReadString(83264), 0, RowValues(0), ValuePrecision, RowValues(1), ValuePrecision, RowValues(2), ValuePrecision, RowValues(3), ValuePrecision, ChartSettingsState, "", 0)
 
 		RowValues(0) = ListSamples.FormatNumberValue(Coefficients(0).BetaHat, NumberFormat)
 		RowValues(1) = ListSamples.FormatNumberValue(Coefficients(1).BetaHat, NumberFormat)
 		RowValues(2) = ListSamples.FormatNumberValue(Coefficients(2).BetaHat, PercentFormat)
 		RowValues(3) = ListSamples.FormatNumberValue(Coefficients(3).BetaHat, PercentFormat)
-		AutoReportModule.AppendValues(StringTable.ReadString(1145927), 0, RowValues(0), ZeroTag, RowValues(1), ZeroTag, RowValues(2), ZeroTag, RowValues(3), ZeroTag, ChartSettingsState, "", 0)
+		AutoReportModule.AppendValues(StringTable.ReadString(1145927), 0, RowValues(0), ValuePrecision, RowValues(1), ValuePrecision, RowValues(2), ValuePrecision, RowValues(3), ValuePrecision, ChartSettingsState, "", 0)
 
 		RowValues(0) = ListSamples.FormatNumberValue(Coefficients(0).HighBound, NumberFormat)
 		RowValues(1) = ListSamples.FormatNumberValue(Coefficients(1).HighBound, NumberFormat)
 		RowValues(2) = ListSamples.FormatNumberValue(Coefficients(2).HighBound, PercentFormat)
 		RowValues(3) = ListSamples.FormatNumberValue(Coefficients(3).HighBound, PercentFormat)
-		AutoReportModule.AppendValues(StringTable.ReadString(11769), 0, RowValues(0), ZeroTag, RowValues(1), ZeroTag, RowValues(2), ZeroTag, RowValues(3), ZeroTag, ChartSettingsState, "", 0)
+		AutoReportModule.AppendValues(StringTable.ReadString(11769), 0, RowValues(0), ValuePrecision, RowValues(1), ValuePrecision, RowValues(2), ValuePrecision, RowValues(3), ValuePrecision, ChartSettingsState, "", 0)
 
 		RowValues(0) = ListSamples.FormatNumberValue(Coefficients(0).Intercept3, NumberFormat)
 		RowValues(1) = ListSamples.FormatNumberValue(Coefficients(1).Intercept3, NumberFormat)
 		RowValues(2) = ListSamples.FormatNumberValue(Coefficients(2).Intercept3, PercentFormat)
 		RowValues(3) = ListSamples.FormatNumberValue(Coefficients(3).Intercept3, PercentFormat)
-		AutoReportModule.AppendValues(StringTable.ReadString(1145956), 0, RowValues(0), ZeroTag, RowValues(1), ZeroTag, RowValues(2), ZeroTag, RowValues(3), ZeroTag, ChartSettingsState, "", 0)
+		AutoReportModule.AppendValues(StringTable.ReadString(1145956), 0, RowValues(0), ValuePrecision, RowValues(1), ValuePrecision, RowValues(2), ValuePrecision, RowValues(3), ValuePrecision, ChartSettingsState, "", 0)
 
 		RowValues(0) = ListSamples.FormatNumberValue(Coefficients(0).StdErrBeta, NumberFormat)
 		RowValues(1) = ListSamples.FormatNumberValue(Coefficients(1).StdErrBeta, NumberFormat)
 		RowValues(2) = ListSamples.FormatNumberValue(Coefficients(2).StdErrBeta, PercentFormat)
 		RowValues(3) = ListSamples.FormatNumberValue(Coefficients(3).StdErrBeta, PercentFormat)
-		AutoReportModule.AppendValues(StringTable.ReadString(83279), 0, RowValues(0), ZeroTag, RowValues(1), ZeroTag, RowValues(2), ZeroTag, RowValues(3), ZeroTag, ChartSettingsState, "", 0)
+		AutoReportModule.AppendValues(StringTable.ReadString(83279), 0, RowValues(0), ValuePrecision, RowValues(1), ValuePrecision, RowValues(2), ValuePrecision, RowValues(3), ValuePrecision, ChartSettingsState, "", 0)
 
 		AutoReportModule.AppendRow(ChartSettingsState)
 
@@ -81,31 +81,31 @@ Partial Friend NotInheritable Class ChartReport
 		RowValues(1) = ListSamples.FormatNumberValue(Coefficients(1).SumSq, NumberFormat)
 		RowValues(2) = ListSamples.FormatNumberValue(Coefficients(2).SumSq, PercentFormat)
 		RowValues(3) = ListSamples.FormatNumberValue(Coefficients(3).SumSq, PercentFormat)
-		AutoReportModule.AppendValues(StringTable.ReadString(327366), 0, RowValues(0), ZeroTag, RowValues(1), ZeroTag, RowValues(2), ZeroTag, RowValues(3), ZeroTag, ChartSettingsState, "", 0)
+		AutoReportModule.AppendValues(StringTable.ReadString(327366), 0, RowValues(0), ValuePrecision, RowValues(1), ValuePrecision, RowValues(2), ValuePrecision, RowValues(3), ValuePrecision, ChartSettingsState, "", 0)
 
 		RowValues(0) = ListSamples.FormatNumberValue(Coefficients(0).Determinant, NumberFormat)
 		RowValues(1) = ListSamples.FormatNumberValue(Coefficients(1).Determinant, NumberFormat)
 		RowValues(2) = ListSamples.FormatNumberValue(Coefficients(2).Determinant, PercentFormat)
 		RowValues(3) = ListSamples.FormatNumberValue(Coefficients(3).Determinant, PercentFormat)
-		AutoReportModule.AppendValues(StringTable.ReadString(1145985), 0, RowValues(0), ZeroTag, RowValues(1), ZeroTag, RowValues(2), ZeroTag, RowValues(3), ZeroTag, ChartSettingsState, "", 0)
+		AutoReportModule.AppendValues(StringTable.ReadString(1145985), 0, RowValues(0), ValuePrecision, RowValues(1), ValuePrecision, RowValues(2), ValuePrecision, RowValues(3), ValuePrecision, ChartSettingsState, "", 0)
 
 		RowValues(0) = ListSamples.FormatNumberValue(Coefficients(0).Variance, NumberFormat)
 		RowValues(1) = ListSamples.FormatNumberValue(Coefficients(1).Variance, NumberFormat)
 		RowValues(2) = ListSamples.FormatNumberValue(Coefficients(2).Variance, PercentFormat)
 		RowValues(3) = ListSamples.FormatNumberValue(Coefficients(3).Variance, PercentFormat)
-		AutoReportModule.AppendValues(StringTable.ReadString(423052), 0, RowValues(0), ZeroTag, RowValues(1), ZeroTag, RowValues(2), ZeroTag, RowValues(3), ZeroTag, ChartSettingsState, "", 0)
+		AutoReportModule.AppendValues(StringTable.ReadString(423052), 0, RowValues(0), ValuePrecision, RowValues(1), ValuePrecision, RowValues(2), ValuePrecision, RowValues(3), ValuePrecision, ChartSettingsState, "", 0)
 
 		RowValues(0) = ListSamples.FormatNumberValue(Coefficients(0).Slope, NumberFormat)
 		RowValues(1) = ListSamples.FormatNumberValue(Coefficients(1).Slope, NumberFormat)
 		RowValues(2) = ListSamples.FormatNumberValue(Coefficients(2).Slope, PercentFormat)
 		RowValues(3) = ListSamples.FormatNumberValue(Coefficients(3).Slope, PercentFormat)
-		AutoReportModule.AppendValues(StringTable.ReadString(1146008), 0, RowValues(0), ZeroTag, RowValues(1), ZeroTag, RowValues(2), ZeroTag, RowValues(3), ZeroTag, ChartSettingsState, "", 0)
+		AutoReportModule.AppendValues(StringTable.ReadString(1146008), 0, RowValues(0), ValuePrecision, RowValues(1), ValuePrecision, RowValues(2), ValuePrecision, RowValues(3), ValuePrecision, ChartSettingsState, "", 0)
 
 		RowValues(0) = ListSamples.FormatNumberValue(Coefficients(0).Covariance, NumberFormat)
 		RowValues(1) = ListSamples.FormatNumberValue(Coefficients(1).Covariance, NumberFormat)
 		RowValues(2) = ListSamples.FormatNumberValue(Coefficients(2).Covariance, PercentFormat)
 		RowValues(3) = ListSamples.FormatNumberValue(Coefficients(3).Covariance, PercentFormat)
-		AutoReportModule.AppendValues(StringTable.ReadString(1146037), 0, RowValues(0), ZeroTag, RowValues(1), ZeroTag, RowValues(2), ZeroTag, RowValues(3), ZeroTag, ChartSettingsState, "", 0)
+		AutoReportModule.AppendValues(StringTable.ReadString(1146037), 0, RowValues(0), ValuePrecision, RowValues(1), ValuePrecision, RowValues(2), ValuePrecision, RowValues(3), ValuePrecision, ChartSettingsState, "", 0)
 
 		AutoReportModule.AppendRow(ChartSettingsState)
 
@@ -114,13 +114,13 @@ Partial Friend NotInheritable Class ChartReport
 		RowValues(1) = ListSamples.FormatNumberValue(Coefficients(1).VarX, PercentFormat)
 		RowValues(2) = ListSamples.FormatNumberValue(Coefficients(2).VarX, PercentFormat)
 		RowValues(3) = ListSamples.FormatNumberValue(Coefficients(3).VarX, PercentFormat)
-		AutoReportModule.AppendValues(StringTable.ReadString(1146082), 0, RowValues(0), ZeroTag, RowValues(1), ZeroTag, RowValues(2), ZeroTag, RowValues(3), ZeroTag, ChartSettingsState, "", 0)
+		AutoReportModule.AppendValues(StringTable.ReadString(1146082), 0, RowValues(0), ValuePrecision, RowValues(1), ValuePrecision, RowValues(2), ValuePrecision, RowValues(3), ValuePrecision, ChartSettingsState, "", 0)
 
 		RowValues(0) = ListSamples.FormatNumberValue(Coefficients(0).MeanX2, PercentFormat)
 		RowValues(1) = ListSamples.FormatNumberValue(Coefficients(1).MeanX2, PercentFormat)
 		RowValues(2) = ListSamples.FormatNumberValue(Coefficients(2).MeanX2, PercentFormat)
 		RowValues(3) = ListSamples.FormatNumberValue(Coefficients(3).MeanX2, PercentFormat)
-		AutoReportModule.AppendValues(StringTable.ReadString(1146131), 0, RowValues(0), ZeroTag, RowValues(1), ZeroTag, RowValues(2), ZeroTag, RowValues(3), ZeroTag, ChartSettingsState, "", 0)
+		AutoReportModule.AppendValues(StringTable.ReadString(1146131), 0, RowValues(0), ValuePrecision, RowValues(1), ValuePrecision, RowValues(2), ValuePrecision, RowValues(3), ValuePrecision, ChartSettingsState, "", 0)
 
 		' Column 1 LowBound over column 0 LowBound. For example, 4 / 2 gives 2. A zero divisor
 		' shows 0 instead of dividing.
@@ -131,7 +131,7 @@ Partial Friend NotInheritable Class ChartReport
 		End If
 		' Only the third value slot is filled. The first two stay blank, so the ratio lines up
 		' under column 2.
-		AutoReportModule.AppendValues(StringTable.ReadString(1146182), 0, "", 0, "", 0, ListSamples.FormatNumberValue(Ratio, PercentFormat), ZeroTag, ChartSettingsState, "", 0)
+		AutoReportModule.AppendValues(StringTable.ReadString(1146182), 0, "", 0, "", 0, ListSamples.FormatNumberValue(Ratio, PercentFormat), ValuePrecision, ChartSettingsState, "", 0)
 
 		' This reuses the first Ratio, so the two ratio blocks must stay in this order. With
 		' column 2 LowBound 0.1 and Ratio 2, the result is 0.05. A zero first ratio also prints 0
@@ -141,7 +141,7 @@ Partial Friend NotInheritable Class ChartReport
 		Else
 			Ratio = 0
 		End If
-		AutoReportModule.AppendValues(StringTable.ReadString(1146209), 0, "", 0, "", 0, ListSamples.FormatNumberValue(Ratio, PercentFormat), ZeroTag, ChartSettingsState, "", 0)
+		AutoReportModule.AppendValues(StringTable.ReadString(1146209), 0, "", 0, "", 0, ListSamples.FormatNumberValue(Ratio, PercentFormat), ValuePrecision, ChartSettingsState, "", 0)
 
 		' Runs last, so the keep-together layout covers every row appended above.
 		AutoReportModule.ApplyKeepTogetherLayout(ChartSettingsState, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)

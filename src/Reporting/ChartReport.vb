@@ -59,12 +59,12 @@ Partial Friend NotInheritable Class ChartReport
 	Dim ShowLegend As Integer
 	Dim AllowEdit As Integer
 	Dim ShowSummary As Integer
-	Dim SourceName As String
+	Dim ErrorMessage As String
 	Dim ExportFlag As Integer
 	Dim ErrorLimit As Double
 	Dim NumberFormat As String
 	Dim PercentFormat As String
-	Dim ZeroTag As Integer
+	Dim ValuePrecision As Integer
 	Dim LoopIndex As Integer
 	''' <summary>
 	''' Arrays declared without bounds stay Nothing until ReDim sizes them. Indexing them or calling
