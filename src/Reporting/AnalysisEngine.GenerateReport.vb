@@ -15,10 +15,10 @@ Partial Friend NotInheritable Class AnalysisEngine
         StringTables2.LoadStringTable(procId, ErrorTexts)
         ChartHelpers.PollForCancel()
         With Format
-            .Mean = .GetFormat(PanelObjects(122).V(0), PrintMode)
-            .SD = .GetFormat(PanelObjects(123).V(0), PrintMode)
-            .Prob = .GetFormat(PanelObjects(124).V(0), PrintMode)
-            .TS = .GetFormat(PanelObjects(125).V(0), PrintMode)
+            .Mean = .GetFormat(PanelObjects(122).V(0), ValuePrecision)
+            .SD = .GetFormat(PanelObjects(123).V(0), ValuePrecision)
+            .Prob = .GetFormat(PanelObjects(124).V(0), ValuePrecision)
+            .TS = .GetFormat(PanelObjects(125).V(0), ValuePrecision)
         End With
         Format.AlphaTitle = StringTable.ReadString(181898)
         ListSamples.LoadDefaultSizes(VarNameMode, ValueLabelMode)

@@ -39,14 +39,14 @@ Partial Friend NotInheritable Class AnalysisEngine
             Case Else
                 ModelString = PanelObjects(132).V(0)
         End Select
-        PrintMode = PanelObjects(74).V(0)
-        ' A panel value of 1 gives print mode 0, and any other value gives 2.
-        If PrintMode = 1 Then
-            PrintMode = 0
+        ValuePrecision = PanelObjects(74).V(0)
+        ' A panel value of 1 gives precision 0, and any other value gives 2.
+        If ValuePrecision = 1 Then
+            ValuePrecision = 0
         Else
-            PrintMode = 2
+            ValuePrecision = 2
         End If
-        StatTestReporter.LoadParametersFromPanel(141, 140, 89, 10, 134, 82, 83, 84, 135, 136, 137, 138, 85, 86, 87, 88, 0, 0,111, Format, PrintMode, False, PanelObjects, Stats)
+        StatTestReporter.LoadParametersFromPanel(141, 140, 89, 10, 134, 82, 83, 84, 135, 136, 137, 138, 85, 86, 87, 88, 0, 0,111, Format, ValuePrecision, False, PanelObjects, Stats)
         ' When a row variable is present, row label mode is forced to 0.
         If Data.RowIndex > 0 Then
             Stats.RowLabelMode = 0

@@ -74,7 +74,7 @@ Partial Friend NotInheritable Class AnalysisEngine
                 End If
             End If
             If TableWanted <> 0 Then
-                AutoReportModule.AppendValues(Buffer(1), 0, Buffer(2), 0, Buffer(3), PrintMode, Buffer(4), PrintMode, Buffer(5), PrintMode, Buffer(6), PrintMode, Buffer(7), PrintMode, HeSetting, "", 0)
+                AutoReportModule.AppendValues(Buffer(1), 0, Buffer(2), 0, Buffer(3), ValuePrecision, Buffer(4), ValuePrecision, Buffer(5), ValuePrecision, Buffer(6), ValuePrecision, Buffer(7), ValuePrecision, HeSetting, "", 0)
             End If
         Next
 
@@ -146,7 +146,7 @@ Partial Friend NotInheritable Class AnalysisEngine
                     End If
                 End If
                 If TableWanted <> 0 Then
-                    AutoReportModule.AppendValues(Buffer(1), 0, Buffer(2), 0, Buffer(3), PrintMode, Buffer(4), PrintMode, Buffer(5), PrintMode, Buffer(6), PrintMode, Buffer(7), PrintMode, HeSetting, "", 0)
+                    AutoReportModule.AppendValues(Buffer(1), 0, Buffer(2), 0, Buffer(3), ValuePrecision, Buffer(4), ValuePrecision, Buffer(5), ValuePrecision, Buffer(6), ValuePrecision, Buffer(7), ValuePrecision, HeSetting, "", 0)
                 End If
             End If
         Next
@@ -160,7 +160,7 @@ Partial Friend NotInheritable Class AnalysisEngine
             Buffer(4) = ErrorMeanSquare
         End If
         If TableWanted <> 0 Then
-            AutoReportModule.AppendValues(Buffer(1), 0, Buffer(2), 0, Buffer(3), PrintMode, Buffer(4), PrintMode, HeSetting, "", 0)
+            AutoReportModule.AppendValues(Buffer(1), 0, Buffer(2), 0, Buffer(3), ValuePrecision, Buffer(4), ValuePrecision, HeSetting, "", 0)
         End If
 
         ReDim Buffer(3)
@@ -170,8 +170,8 @@ Partial Friend NotInheritable Class AnalysisEngine
         Buffer(2) = Data.Height - 1
         Buffer(3) = ListSamples.FormatNumberValue(LastValue, Format.SD)
         If TableWanted <> 0 Then
-            AutoReportModule.AppendValues(Buffer(1), 0, Buffer(2), PrintMode, Buffer(3), PrintMode, HeSetting, "", 0)
-            AutoReportModule.AppendValues(ErrorTexts(43), 0, Data.Height, PrintMode, HeSetting, "", 0)
+            AutoReportModule.AppendValues(Buffer(1), 0, Buffer(2), ValuePrecision, Buffer(3), ValuePrecision, HeSetting, "", 0)
+            AutoReportModule.AppendValues(ErrorTexts(43), 0, Data.Height, ValuePrecision, HeSetting, "", 0)
             If Significant Then
                 AutoReportModule.AddFooterText(StringTable.ReadString(921278) & AlphaText, 0, HeSetting, 0)
             End If

@@ -46,7 +46,7 @@ Partial Friend NotInheritable Class AnalysisEngine
     Private Alpha As Double 'Significance level (panel object 73).
 
     Private TotalRows As Integer 'Line Color (used for outliers and residual line).
-    Private PrintMode As Integer 'Interval Line Color.
+    Private ValuePrecision As Integer 'Precision of the written values: 0 (Double) or 2 (Single).
 	'---------------------------------------------
     Private ModelChoice As Integer 'Panel object 131: 0=all terms, 1-4=terms up to that many factors, else the typed model.
     Private Footer As String

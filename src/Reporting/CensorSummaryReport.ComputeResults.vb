@@ -141,7 +141,7 @@ Namespace Reporting
                                     Extras(6) = ListSamples.FormatNumberValue(MarkerSize / (MarkerSize + MarginTop * Exp(-MarginRight)) * 100.0, Separator)
                                 End If
                             End If
-                            AutoReportModule.AppendValues(Extras(1), PrintMode, Extras(2), PrintMode, Extras(3), PrintMode, Extras(4), PrintMode, Extras(5), PrintMode, Extras(6), PrintMode, HeSettings, "", 0)
+                            AutoReportModule.AppendValues(Extras(1), ValuePrecision, Extras(2), ValuePrecision, Extras(3), ValuePrecision, Extras(4), ValuePrecision, Extras(5), ValuePrecision, Extras(6), ValuePrecision, HeSettings, "", 0)
                         End If
                     Next RightIndex
                 End If

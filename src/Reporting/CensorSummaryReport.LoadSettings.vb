@@ -99,12 +99,12 @@ Partial Friend NotInheritable Class CensorSummaryReport
 		' Shows confidence as a percent: a CLAlpha of 0.05 gives 95.
 		ConfidencePercent = Strings.Format(100 * (1 - CensorRegion.CLAlpha), StringTable.ReadString(921559))
 
-		PrintMode = CInt(PanelObjects(19).V(0))
+		ValuePrecision = CInt(PanelObjects(19).V(0))
 		' A panel value of 1 maps to 0, and any other value maps to 2.
-		If PrintMode = 1 Then
-			PrintMode = 0
+		If ValuePrecision = 1 Then
+			ValuePrecision = 0
 		Else
-			PrintMode = 2
+			ValuePrecision = 2
 		End If
 
 		'Load Sts 

@@ -47,7 +47,7 @@ Partial Friend NotInheritable Class CensorSummaryReport
 					Extras(7) = MarginLeft + RangeStart * TickSpacingY
 				End If
 
-				AutoReportModule.AppendValues(Extras(1), 0, Extras(2), PrintMode, Extras(3), PrintMode, Extras(4), PrintMode, Extras(5), PrintMode, Extras(6), PrintMode, Extras(7), PrintMode, HeSettings, "", 0)
+				AutoReportModule.AppendValues(Extras(1), 0, Extras(2), ValuePrecision, Extras(3), ValuePrecision, Extras(4), ValuePrecision, Extras(5), ValuePrecision, Extras(6), ValuePrecision, Extras(7), ValuePrecision, HeSettings, "", 0)
 			Next RightIndex
 
 
@@ -85,7 +85,7 @@ Partial Friend NotInheritable Class CensorSummaryReport
 							AxisMinX = AxisMaxX
 						End If
 					End If
-					AutoReportModule.AppendValues(Extras(1), 0, Extras(2), PrintMode, Extras(3), PrintMode, Extras(4), PrintMode, Extras(5), PrintMode, Extras(6), PrintMode, Extras(7), PrintMode, HeSettings, "", 0)
+					AutoReportModule.AppendValues(Extras(1), 0, Extras(2), ValuePrecision, Extras(3), ValuePrecision, Extras(4), ValuePrecision, Extras(5), ValuePrecision, Extras(6), ValuePrecision, Extras(7), ValuePrecision, HeSettings, "", 0)
 
 					If CensorRegion.distribution = 8 Then
 
@@ -115,7 +115,7 @@ Partial Friend NotInheritable Class CensorSummaryReport
 								End If
 							End If
 						End If
-						AutoReportModule.AppendValues(Extras(1), 0, Extras(2), PrintMode, Extras(3), PrintMode, Extras(4), PrintMode, Extras(5), PrintMode, Extras(6), PrintMode, Extras(7), PrintMode, HeSettings, "", 0)
+						AutoReportModule.AppendValues(Extras(1), 0, Extras(2), ValuePrecision, Extras(3), ValuePrecision, Extras(4), ValuePrecision, Extras(5), ValuePrecision, Extras(6), ValuePrecision, Extras(7), ValuePrecision, HeSettings, "", 0)
 					End If
 				Case 1, 2, 3, 6, 7
 
@@ -139,7 +139,7 @@ Partial Friend NotInheritable Class CensorSummaryReport
 
 						End If
 					End If
-					AutoReportModule.AppendValues(Extras(1), 0, Extras(2), PrintMode, Extras(3), PrintMode, Extras(4), PrintMode, Extras(5), PrintMode, Extras(6), PrintMode, Extras(7), PrintMode, HeSettings, "", 0)
+					AutoReportModule.AppendValues(Extras(1), 0, Extras(2), ValuePrecision, Extras(3), ValuePrecision, Extras(4), ValuePrecision, Extras(5), ValuePrecision, Extras(6), ValuePrecision, Extras(7), ValuePrecision, HeSettings, "", 0)
 				Case 9
 
 					'L1 Observed
@@ -161,7 +161,7 @@ Partial Friend NotInheritable Class CensorSummaryReport
 							End If
 						End If
 					End If
-					AutoReportModule.AppendValues(Extras(1), 0, Extras(2), PrintMode, Extras(3), PrintMode, Extras(4), PrintMode, Extras(5), PrintMode, Extras(6), PrintMode, Extras(7), PrintMode, HeSettings, "", 0)
+					AutoReportModule.AppendValues(Extras(1), 0, Extras(2), ValuePrecision, Extras(3), ValuePrecision, Extras(4), ValuePrecision, Extras(5), ValuePrecision, Extras(6), ValuePrecision, Extras(7), ValuePrecision, HeSettings, "", 0)
 
 					ReDim Extras(7)
 					Extras(1) = StringTable.ReadString(106504)
@@ -185,18 +185,18 @@ Partial Friend NotInheritable Class CensorSummaryReport
 							End If
 						End If
 					End If
-					AutoReportModule.AppendValues(Extras(1), 0, Extras(2), PrintMode, Extras(3), PrintMode, Extras(4), PrintMode, Extras(5), PrintMode, Extras(6), PrintMode, Extras(7), PrintMode, HeSettings, "", 0)
+					AutoReportModule.AppendValues(Extras(1), 0, Extras(2), ValuePrecision, Extras(3), ValuePrecision, Extras(4), ValuePrecision, Extras(5), ValuePrecision, Extras(6), ValuePrecision, Extras(7), ValuePrecision, HeSettings, "", 0)
 			End Select
 
 			'Reports
 			AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(955025), 0, HeSettings, 0)
 			AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(295317), 0, HeSettings, 0)
 
-			AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(653860), 0, ListSamples.FormatNumberValue(CensorRegion.RSquared, StringTable.ReadString(917582)), PrintMode, HeSettings, 0)
+			AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(653860), 0, ListSamples.FormatNumberValue(CensorRegion.RSquared, StringTable.ReadString(917582)), ValuePrecision, HeSettings, 0)
 
-			AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(938607), 0, CensorRegion.LogLikelihood, PrintMode, HeSettings, 0)
+			AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(938607), 0, CensorRegion.LogLikelihood, ValuePrecision, HeSettings, 0)
 
-			AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(835720), 0, CensorRegion.iter, PrintMode, HeSettings, 0)
+			AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(835720), 0, CensorRegion.iter, ValuePrecision, HeSettings, 0)
 
 			AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(295317), 0, HeSettings, 0)
 

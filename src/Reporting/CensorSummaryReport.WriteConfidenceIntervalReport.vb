@@ -108,7 +108,7 @@ Partial Friend NotInheritable Class CensorSummaryReport
                     Extras(4) = ListSamples.FormatNumberValue(Rotation, Suffix)
                     Extras(5) = ListSamples.FormatNumberValue(Scale, Suffix)
                     Extras(6) = ListSamples.FormatNumberValue(TitleOffset, Suffix)
-                    AutoReportModule.AppendValues(Extras(1), PrintMode, Extras(2), PrintMode, Extras(3), PrintMode, Extras(4), PrintMode, Extras(5), PrintMode, Extras(6), PrintMode, HeSettings, "", 0)
+                    AutoReportModule.AppendValues(Extras(1), ValuePrecision, Extras(2), ValuePrecision, Extras(3), ValuePrecision, Extras(4), ValuePrecision, Extras(5), ValuePrecision, Extras(6), ValuePrecision, HeSettings, "", 0)
                 Next RightIndex
             End If
         Next Layer
@@ -122,7 +122,7 @@ Partial Friend NotInheritable Class CensorSummaryReport
         Call MatrixPrintHelpers.ResetPrintOptions(PrintFormat)
         PrintFormat.Page = HeSettings.Ptt
         PrintFormat.SectionTitle = Headers(87)
-        PrintFormat.Dbl = PrintMode
+        PrintFormat.Dbl = ValuePrecision
         For RightIndex = 1 To 6
             PrintFormat.ColFormat(RightIndex) = ""
         Next RightIndex

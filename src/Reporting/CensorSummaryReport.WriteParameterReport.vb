@@ -329,13 +329,13 @@ Partial Friend NotInheritable Class CensorSummaryReport
             ' Extras(4) is written before Extras(3) so that the values line up with the column
             ' headings written above.
             AutoReportModule.AppendValues(
-            Extras(1), PrintMode,
-            Extras(2), PrintMode,
-            Extras(4), PrintMode,
-            Extras(3), PrintMode,
-            Extras(5), PrintMode,
-            Extras(6), PrintMode,
-            Extras(7), PrintMode,
+            Extras(1), ValuePrecision,
+            Extras(2), ValuePrecision,
+            Extras(4), ValuePrecision,
+            Extras(3), ValuePrecision,
+            Extras(5), ValuePrecision,
+            Extras(6), ValuePrecision,
+            Extras(7), ValuePrecision,
             HeSettings, "", 0)
         Next
 

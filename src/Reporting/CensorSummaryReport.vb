@@ -86,7 +86,7 @@ Partial Friend NotInheritable Class CensorSummaryReport
    Dim Version As Integer
    Dim Title As String
    Dim Status As Integer
-   Dim PrintMode As Integer
+   Dim ValuePrecision As Integer
    Dim ConfidencePercent As String
    Dim VarNameMode As Integer
 

@@ -14,11 +14,11 @@ Partial Friend NotInheritable Class CompatibilitySolver
         LoadRulerData()
         StringTables2.LoadStringTable(procNo, _messages)
 
-        PrintMode = CInt(PanelObjects(33).V(0))
-        If PrintMode = 1 Then
-            PrintMode = 0
+        ValuePrecision = CInt(PanelObjects(33).V(0))
+        If ValuePrecision = 1 Then
+            ValuePrecision = 0
         Else
-            PrintMode = 2
+            ValuePrecision = 2
         End If
 
         WeightColumn = SpecParser.ParseSingleIndex(0, PanelObjects(1).V(0))

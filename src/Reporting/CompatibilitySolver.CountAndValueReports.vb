@@ -33,7 +33,7 @@ Namespace Reporting
                     Records(2) = TermDF(Height)
                     Records(3) = Frame
 
-                    AutoReportModule.AppendValues(Records(1), 0, Records(2), PrintMode, Records(3), PrintMode, ElementKind, "", 0)
+                    AutoReportModule.AppendValues(Records(1), 0, Records(2), ValuePrecision, Records(3), ValuePrecision, ElementKind, "", 0)
                     Code = Code + 1
                 End If
             Next Height
@@ -68,7 +68,7 @@ Namespace Reporting
                 Records(5) = ListSamples.FormatNumberValue(1 - DistributionFunctions.ChiSquareCdf(PearsonChiSquares(Height), FitDF(Height)), StringTable.ReadString(935199))
                 Records(6) = FitModels(Height)
 
-                AutoReportModule.AppendValues(Records(1), PrintMode, Records(2), PrintMode, Records(3), PrintMode, Records(4), PrintMode, Records(5), PrintMode, Records(6), 0, ElementKind, "", 0)
+                AutoReportModule.AppendValues(Records(1), ValuePrecision, Records(2), ValuePrecision, Records(3), ValuePrecision, Records(4), ValuePrecision, Records(5), ValuePrecision, Records(6), 0, ElementKind, "", 0)
                 Code = Code + 1
             Next Height
 

@@ -50,9 +50,9 @@ Partial Friend NotInheritable Class CompatibilitySolver
             If InStr(Names(Height), _messages(75)) <> 0 Then
                Records(5) = ListSamples.FormatNumberValue(Moments(Height), StringTable.ReadString(933700))
                Records(6) = ListSamples.FormatNumberValue(1 - DistributionFunctions.ChiSquareCdf(Moments(Height), Indices(Height)), StringTable.ReadString(935199))
-               AutoReportModule.AppendValues(Records(1), 0, Records(2), PrintMode, Records(3), PrintMode, Records(4), PrintMode, Records(5), PrintMode, Records(6), PrintMode, ElementKind, "", 0)
+               AutoReportModule.AppendValues(Records(1), 0, Records(2), ValuePrecision, Records(3), ValuePrecision, Records(4), ValuePrecision, Records(5), ValuePrecision, Records(6), ValuePrecision, ElementKind, "", 0)
             Else
-               AutoReportModule.AppendValues(Records(1), 0, Records(2), PrintMode, Records(3), PrintMode, Records(4), PrintMode, ElementKind, "", 0)
+               AutoReportModule.AppendValues(Records(1), 0, Records(2), ValuePrecision, Records(3), ValuePrecision, Records(4), ValuePrecision, ElementKind, "", 0)
             End If
             ' The table breaks after row Step + 1. A footer closes the first part, and row Step +
             ' 2 opens a continued block with its own title and headings.
@@ -105,8 +105,8 @@ Partial Friend NotInheritable Class CompatibilitySolver
       Records(8) = ListSamples.FormatNumberValue(Areas(Tick), StringTable.ReadString(946159))
       Records(9) = ListSamples.FormatNumberValue(Angles(Tick), StringTable.ReadString(935199))
       Records(10) = Codes(Tick)
-      ' Columns 1, 6 and 10 (index, header text, code) pass 0 instead of PrintMode.
-      AutoReportModule.AppendValues(Records(1), 0, Records(2), PrintMode, Records(3), PrintMode, Records(4), PrintMode, Records(5), PrintMode, Records(6), 0, Records(7), PrintMode, Records(8), PrintMode, Records(9), PrintMode, Records(10), 0, ElementKind, "", 0)
+      ' Columns 1, 6 and 10 (index, header text, code) pass 0 instead of ValuePrecision.
+      AutoReportModule.AppendValues(Records(1), 0, Records(2), ValuePrecision, Records(3), ValuePrecision, Records(4), ValuePrecision, Records(5), ValuePrecision, Records(6), 0, Records(7), ValuePrecision, Records(8), ValuePrecision, Records(9), ValuePrecision, Records(10), 0, ElementKind, "", 0)
    End Sub
 
 End Class

@@ -51,7 +51,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private Section As Integer
     Private Panel As Integer
     Private Zone As Integer
-    Private PrintMode As Integer
+    Private ValuePrecision As Integer
     Private CellConstant As Double
     Private PassDeviations() As Double
     Private Cursor As Integer
