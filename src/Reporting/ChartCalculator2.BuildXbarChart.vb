@@ -488,12 +488,12 @@ Namespace Reporting
             _chartParams.RowStart = 1
             _chartParams.RowStop = _chartParams.NumRows
 
-            _decimals = _panelObjects(45).V(0)
+            ValuePrecision = _panelObjects(45).V(0)
             ' A panel value of 1 gives 0 decimals. Any other value gives 2.
-            If _decimals = 1 Then
-                _decimals = 0
+            If ValuePrecision = 1 Then
+                ValuePrecision = 0
             Else
-                _decimals = 2
+                ValuePrecision = 2
             End If
 
             AutoReportModule.ResetDocumentState(_headerInfo)

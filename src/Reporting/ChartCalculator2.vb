@@ -51,7 +51,7 @@ Partial Friend NotInheritable Class ChartCalculator2
 
     Dim _averageRange As Double
     Dim _sumSquares As Double
-    Dim _decimals As Integer
+    Dim ValuePrecision As Integer
     Dim _groupCount2 As Integer
     Dim _groupSizes() As Integer
     Dim _controlValue As Double

@@ -456,13 +456,13 @@ Namespace Reporting
       _xbarParameters.RowStart = 1 ' Set to one in case not set later.
       _xbarParameters.RowStop = _xbarParameters.NumRows
 
-      _sampleIndex = CInt(_panelObjects(39).V(0))
+      ValuePrecision = CInt(_panelObjects(39).V(0))
 
       ' Panel value 1 maps to 0; any other value maps to 2.
-      If _sampleIndex = 1 Then
-        _sampleIndex = 0
+      If ValuePrecision = 1 Then
+        ValuePrecision = 0
       Else '2
-        _sampleIndex = 2
+        ValuePrecision = 2
       End If
 
       AutoReportModule.ResetDocumentState(_histogramType)

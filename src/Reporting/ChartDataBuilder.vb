@@ -62,7 +62,7 @@ Partial Friend NotInheritable Class ChartDataBuilder
     Dim _columnOffset As Integer
     Dim _subgroupSize As Integer
     Dim _subgroupCount As Integer
-    Dim _sampleIndex As Integer
+    Dim ValuePrecision As Integer
     Dim _resultCode As Integer
     Dim _flagMask As Integer
     Dim _decimalPlaces As Integer

@@ -434,11 +434,11 @@ Namespace Reporting
             _xbarParams.RowStart = 1
             _xbarParams.RowStop = _xbarParams.NumRows
             ' An entry 45 value of 1 maps to 0; any other value maps to 2.
-            _rowCount = CInt(_panelObjects(45).V(0))
-            If _rowCount = 1 Then
-                _rowCount = 0
+            ValuePrecision = CInt(_panelObjects(45).V(0))
+            If ValuePrecision = 1 Then
+                ValuePrecision = 0
             Else
-                _rowCount = 2
+                ValuePrecision = 2
             End If
             ' Document state is reset before the report is initialised and titled. Both chart
             ' passes then write into it.

@@ -56,7 +56,7 @@ Partial Friend NotInheritable Class ChartLayoutState
     Private _d3Factor As Double
     Private _effectSize As Double
     Private _alphaLevel As Double
-    Private _rowCount As Integer
+    Private ValuePrecision As Integer
     Private _columnCount As Integer
     ''' <summary>
     ''' Arrays declared without a size, like this one, stay Nothing until assigned. Reading Length

@@ -505,12 +505,12 @@ Partial Friend NotInheritable Class ChartNotesWriter
         _parameters.RowStart = 1
         _parameters.RowStop = _parameters.NumRows
 
-        _groupIndex = CInt(PanelObjects(45).V(0))
+        ValuePrecision = CInt(PanelObjects(45).V(0))
         ' A panel value of 1 maps to 0; any other value maps to 2.
-        If _groupIndex = 1 Then
-            _groupIndex = 0
+        If ValuePrecision = 1 Then
+            ValuePrecision = 0
         Else
-            _groupIndex = 2
+            ValuePrecision = 2
         End If
         ' The document is reset and the layout and header are built once, before pass 1. Pass 2
         ' writes into the same document.

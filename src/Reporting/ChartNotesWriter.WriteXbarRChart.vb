@@ -30,33 +30,33 @@ Partial Friend NotInheritable Class ChartNotesWriter
         ChartHelpers.PollForCancel()
         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1150145) & _captionText, 0, _cursor)
 
-        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1019114), 0, _categoryIndices(_currentIndex), _groupIndex, _cursor, 3)
+        AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1019114), 0, _categoryIndices(_currentIndex), ValuePrecision, _cursor, 3)
 
         AutoReportModule.Invoke(StringTable.ReadString(1150229), 0, StringTable.ReadString(837840), 0, _cursor)
-        AutoReportModule.AppendValues(StringTable.ReadString(1405812), 0, _centerValues(_currentIndex, 1), _groupIndex, _cursor, "", 0)
+        AutoReportModule.AppendValues(StringTable.ReadString(1405812), 0, _centerValues(_currentIndex, 1), ValuePrecision, _cursor, "", 0)
         ' Column 1 of _centerValues is always written, and column 0 only when FixedMeanInt is 1.
-        If _parameters.FixedMeanInt = 1 Then AutoReportModule.AppendValues(StringTable.ReadString(947166), 0, _centerValues(_currentIndex, 0), _groupIndex, _cursor, "", 0)
+        If _parameters.FixedMeanInt = 1 Then AutoReportModule.AppendValues(StringTable.ReadString(947166), 0, _centerValues(_currentIndex, 0), ValuePrecision, _cursor, "", 0)
         ' _scatterNu 0 chooses the sigma row by _columnIndex and 1 chooses it by RangeChart. Any
         ' other value prints column 0 of _sigmaTable followed by the value for the chart type.
         Select Case _scatterNu
             Case 0
                 If _columnIndex = 2 Then
-                    AutoReportModule.AppendValues(StringTable.ReadString(1019441), 0, _factorMatrix(_currentIndex, 1), _groupIndex, _cursor, "", 0)
+                    AutoReportModule.AppendValues(StringTable.ReadString(1019441), 0, _factorMatrix(_currentIndex, 1), ValuePrecision, _cursor, "", 0)
                 Else
-                    AutoReportModule.AppendValues(StringTable.ReadString(1019452), 0, _rangeValues(_currentIndex, 3), _groupIndex, _cursor, "", 0)
+                    AutoReportModule.AppendValues(StringTable.ReadString(1019452), 0, _rangeValues(_currentIndex, 3), ValuePrecision, _cursor, "", 0)
                 End If
             Case 1
                 If _parameters.RangeChart = 0 Then
-                    AutoReportModule.AppendValues(StringTable.ReadString(1019441), 0, _factorMatrix(_currentIndex, 1), _groupIndex, _cursor, "", 0)
+                    AutoReportModule.AppendValues(StringTable.ReadString(1019441), 0, _factorMatrix(_currentIndex, 1), ValuePrecision, _cursor, "", 0)
                 Else
-                    AutoReportModule.AppendValues(StringTable.ReadString(1150252), 0, _rangeValues(_currentIndex, 1), _groupIndex, _cursor, "", 0)
+                    AutoReportModule.AppendValues(StringTable.ReadString(1150252), 0, _rangeValues(_currentIndex, 1), ValuePrecision, _cursor, "", 0)
                 End If
             Case Else
-                AutoReportModule.AppendValues(StringTable.ReadString(1150299), 0, _sigmaTable(_currentIndex, 0), _groupIndex, _cursor, "", 0)
+                AutoReportModule.AppendValues(StringTable.ReadString(1150299), 0, _sigmaTable(_currentIndex, 0), ValuePrecision, _cursor, "", 0)
                 If _parameters.RangeChart = 0 Then
-                    AutoReportModule.AppendValues(StringTable.ReadString(1150358), 0, _factorMatrix(_currentIndex, 0), _groupIndex, _cursor, "", 0)
+                    AutoReportModule.AppendValues(StringTable.ReadString(1150358), 0, _factorMatrix(_currentIndex, 0), ValuePrecision, _cursor, "", 0)
                 Else
-                    AutoReportModule.AppendValues(StringTable.ReadString(1150397), 0, _rangeValues(_currentIndex, 0), _groupIndex, _cursor, "", 0)
+                    AutoReportModule.AppendValues(StringTable.ReadString(1150397), 0, _rangeValues(_currentIndex, 0), ValuePrecision, _cursor, "", 0)
                 End If
         End Select
 
@@ -68,8 +68,8 @@ Partial Friend NotInheritable Class ChartNotesWriter
         AutoReportModule.AppendFormattedNumber(StringTable.ReadString(1324179) & _scatterGroups(_currentIndex) & StringTable.ReadString(201514), 0, _cursor, 3)
         AutoReportModule.Invoke("", 0, StringTable.ReadString(1150495), 0, _cursor)
         AutoReportModule.Invoke(StringTable.ReadString(1150556), 0, StringTable.ReadString(85551), 0, StringTable.ReadString(85614), 0, _cursor)
-        AutoReportModule.AppendValues(StringTable.ReadString(326480), 0, _parameters.xbarLow(_currentIndex), _groupIndex, _parameters.xbarUp(_currentIndex), _groupIndex, _cursor, "", 0)
-        AutoReportModule.AppendValues(_centerLabel, 0, _baselineValue, _groupIndex, _referenceValue, _groupIndex, _cursor, "", 0)
+        AutoReportModule.AppendValues(StringTable.ReadString(326480), 0, _parameters.xbarLow(_currentIndex), ValuePrecision, _parameters.xbarUp(_currentIndex), ValuePrecision, _cursor, "", 0)
+        AutoReportModule.AppendValues(_centerLabel, 0, _baselineValue, ValuePrecision, _referenceValue, ValuePrecision, _cursor, "", 0)
         AutoReportModule.ApplyKeepTogetherLayout(_cursor, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
 
         ChartHelpers.PollForCancel()
@@ -82,11 +82,11 @@ Partial Friend NotInheritable Class ChartNotesWriter
         ' The suffix marks the row whose source column equals _columnIndex: column 2 for this row,
         ' 3 for the next and 1 for the last.
         If _columnIndex = 2 Then _suffix = StringTable.ReadString(195739) Else _suffix = ""
-        AutoReportModule.AppendValues(StringTable.ReadString(947272) & _suffix, 0, _factorMatrix(_currentIndex, 2), _groupIndex, _sigmaTable(_currentIndex, 2), _groupIndex, _cursor, "", 0)
+        AutoReportModule.AppendValues(StringTable.ReadString(947272) & _suffix, 0, _factorMatrix(_currentIndex, 2), ValuePrecision, _sigmaTable(_currentIndex, 2), ValuePrecision, _cursor, "", 0)
         If _columnIndex = 3 Then _suffix = StringTable.ReadString(195739) Else _suffix = ""
-        AutoReportModule.AppendValues(StringTable.ReadString(947301) & _suffix, 0, _rangeValues(_currentIndex, 3), _groupIndex, _sigmaTable(_currentIndex, 3), _groupIndex, _cursor, "", 0)
+        AutoReportModule.AppendValues(StringTable.ReadString(947301) & _suffix, 0, _rangeValues(_currentIndex, 3), ValuePrecision, _sigmaTable(_currentIndex, 3), ValuePrecision, _cursor, "", 0)
         If _columnIndex = 1 Then _suffix = StringTable.ReadString(195739) Else _suffix = ""
-        AutoReportModule.AppendValues(StringTable.ReadString(947356) & _suffix, 0, _rangeValues(_currentIndex, 1), _groupIndex, _sigmaTable(_currentIndex, 1), _groupIndex, _cursor, "", 0)
+        AutoReportModule.AppendValues(StringTable.ReadString(947356) & _suffix, 0, _rangeValues(_currentIndex, 1), ValuePrecision, _sigmaTable(_currentIndex, 1), ValuePrecision, _cursor, "", 0)
 
         ' The headers below reuse _suffix as last set for column 1, so they carry the marker only
         ' when _columnIndex is 1. This block must stay after that assignment.
@@ -96,7 +96,7 @@ Partial Friend NotInheritable Class ChartNotesWriter
             AutoReportModule.Invoke(StringTable.ReadString(950097), 0, StringTable.ReadString(947742), 0, StringTable.ReadString(947742), 0, _cursor)
 
             AutoReportModule.Invoke(StringTable.ReadString(1150620), 0, StringTable.ReadString(1019441) & _suffix, 0, StringTable.ReadString(1019452) & _suffix, 0, _cursor)
-            AutoReportModule.AppendValues(_sigmaTable(_currentIndex, 0), _groupIndex, _factorMatrix(_currentIndex, 0), _groupIndex, _rangeValues(_currentIndex, 0), _groupIndex, _cursor, "", 0)
+            AutoReportModule.AppendValues(_sigmaTable(_currentIndex, 0), ValuePrecision, _factorMatrix(_currentIndex, 0), ValuePrecision, _rangeValues(_currentIndex, 0), ValuePrecision, _cursor, "", 0)
         End If
 
         AutoReportModule.AddFooterText(StringTable.ReadString(947438), 0, _cursor, 0)

@@ -63,7 +63,7 @@ Partial Friend NotInheritable Class ChartNotesWriter
 	Dim _curveSmooth As Double
 	Dim _fitQuality As Double
 	Dim _fitResidual As Double
-	Dim _groupIndex As Integer
+	Dim ValuePrecision As Integer
 	Dim _groupCount2 As Integer
 	Dim _groupMembership() As Integer
 	Dim _groupWeight As Double

@@ -441,12 +441,12 @@ Partial Friend NotInheritable Class ChartParameters
 		_chartParams.RowStart = 1
 		_chartParams.RowStop = _chartParams.NumRows
 
-		SampleSize = PanelObjects(45).V(0)
+		ValuePrecision = PanelObjects(45).V(0)
 		' Panel value 1 maps to 0. Every other value maps to 2.
-		If SampleSize = 1 Then
-			SampleSize = 0
+		If ValuePrecision = 1 Then
+			ValuePrecision = 0
 		Else
-			SampleSize = 2
+			ValuePrecision = 2
 		End If
 		AutoReportModule.ResetDocumentState(HeSettings)
 

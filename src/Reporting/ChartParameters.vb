@@ -69,7 +69,7 @@ Namespace Reporting
         Private CorrelationValue As Double
         Private PValue As Double
         Private ConfidenceLevel As Double
-        Private SampleSize As Integer
+        Private ValuePrecision As Integer
         Private GroupCount As Integer
         Private GroupIndexes() As Integer
         Private ScaleFactor As Double

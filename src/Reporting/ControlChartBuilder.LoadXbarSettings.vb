@@ -441,12 +441,12 @@ Namespace Reporting
             _chartParams.NumRows = DataRowCount
             _chartParams.RowStart = 1
             _chartParams.RowStop = _chartParams.NumRows
-            RowCount = CInt(PanelObjects(45).V(0))
+            ValuePrecision = CInt(PanelObjects(45).V(0))
             ' A panel value of 1 maps to 0; any other value maps to 2.
-            If RowCount = 1 Then
-                RowCount = 0
+            If ValuePrecision = 1 Then
+                ValuePrecision = 0
             Else
-                RowCount = 2
+                ValuePrecision = 2
             End If
             AutoReportModule.ResetDocumentState(HeaderStyle)
             InitializeReportLayout()

@@ -64,7 +64,7 @@ Partial Friend NotInheritable Class ControlChartBuilder
     Private Variance As Double
     Private Sigma As Double
     Private Weight As Double
-    Private RowCount As Integer
+    Private ValuePrecision As Integer
     Private ColumnCount As Integer
     Private RowIndices() As Integer
     Private Scale As Double

@@ -608,13 +608,13 @@ Namespace Reporting
             _chartParams.RowStart = 1
             _chartParams.RowStop = _chartParams.NumRows
 
-            _sampleSize = _panelObjects(45).V(0)
+            ValuePrecision = _panelObjects(45).V(0)
 
             ' Panel value 1 maps to 0, and every other value maps to 2.
-            If _sampleSize = 1 Then
-                _sampleSize = 0
+            If ValuePrecision = 1 Then
+                ValuePrecision = 0
             Else
-                _sampleSize = 2
+                ValuePrecision = 2
             End If
 
             ' The document is reset before layout and titles are set, so both passes write into

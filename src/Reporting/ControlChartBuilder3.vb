@@ -69,7 +69,7 @@ Partial Friend NotInheritable Class ControlChartBuilder3
 
     Dim _scaleFactor As Double
     Dim _offsetFactor As Double
-    Dim _sampleSize As Integer
+    Dim ValuePrecision As Integer
     ''' <summary>
     ''' Integer fields used as divisors behave differently from Double ones. The \ operator throws
     ''' DivideByZeroException on 0, while / converts to Double and returns Infinity or NaN instead.

@@ -21,12 +21,12 @@ Partial Friend NotInheritable Class CorrelationAnalyzer
 		StringTables2.LoadStringTable(H, Notes)
 		ListSamples.LoadDefaultSizes(Level, 0)
 
-		SeriesCount = CInt(_panelObjects(15).V(0))
+		ValuePrecision = CInt(_panelObjects(15).V(0))
 		' An option value of 1 maps to 0 and every other value to 2.
-		If SeriesCount = 1 Then
-			SeriesCount = 0
+		If ValuePrecision = 1 Then
+			ValuePrecision = 0
 		Else
-			SeriesCount = 2
+			ValuePrecision = 2
 		End If
 
 		Checkpoint = CInt(_panelObjects(17).V(0))

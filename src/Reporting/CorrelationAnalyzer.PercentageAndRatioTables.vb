@@ -28,9 +28,9 @@ Partial Friend NotInheritable Class CorrelationAnalyzer
 			Else
 				_titleText = StringTable.ReadString(244252)
 			End If
-			AutoReportModule.AppendValues(Key, 0, ListSamples.FormatNumberValue(_eigenValues(_iIndex), StringTable.ReadString(933700)), SeriesCount, ListSamples.FormatNumberValue(Spacing, StringTable.ReadString(933700)), SeriesCount, ListSamples.FormatNumberValue(Variance, StringTable.ReadString(933700)), SeriesCount, _titleText, 0, _heOutput, "", 0)
+			AutoReportModule.AppendValues(Key, 0, ListSamples.FormatNumberValue(_eigenValues(_iIndex), StringTable.ReadString(933700)), ValuePrecision, ListSamples.FormatNumberValue(Spacing, StringTable.ReadString(933700)), ValuePrecision, ListSamples.FormatNumberValue(Variance, StringTable.ReadString(933700)), ValuePrecision, _titleText, 0, _heOutput, "", 0)
 		Next _iIndex
-		AutoReportModule.AppendValues(Notes(8), 0, ListSamples.FormatNumberValue(Frequency, StringTable.ReadString(933700)), SeriesCount, _heOutput, "", 0)
+		AutoReportModule.AppendValues(Notes(8), 0, ListSamples.FormatNumberValue(Frequency, StringTable.ReadString(933700)), ValuePrecision, _heOutput, "", 0)
 		AutoReportModule.ApplyKeepTogetherLayout(_heOutput, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
 	End Sub
 	Private Sub WriteHeaderRow()
@@ -73,7 +73,7 @@ Partial Friend NotInheritable Class CorrelationAnalyzer
 				End If
 			Next _jIndex
 			Payloads(0) = Aliases(_iIndex)
-			AutoReportModule.AppendValues(Payloads(0), SeriesCount, Payloads(1), SeriesCount, Payloads(2), SeriesCount, Payloads(3), SeriesCount, Payloads(4), SeriesCount, Payloads(5), SeriesCount, Payloads(6), SeriesCount, Payloads(7), SeriesCount, _heOutput, "", 0)
+			AutoReportModule.AppendValues(Payloads(0), ValuePrecision, Payloads(1), ValuePrecision, Payloads(2), ValuePrecision, Payloads(3), ValuePrecision, Payloads(4), ValuePrecision, Payloads(5), ValuePrecision, Payloads(6), ValuePrecision, Payloads(7), ValuePrecision, _heOutput, "", 0)
 		Next _iIndex
 		AutoReportModule.ApplyKeepTogetherLayout(_heOutput, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
 	End Sub
@@ -110,14 +110,14 @@ Partial Friend NotInheritable Class CorrelationAnalyzer
 				Beta = 1
 			End If
 			Beta = 100 * Beta
-			AutoReportModule.AppendValues(CStr(_iIndex), 0, ListSamples.FormatNumberValue(Deltas(_iIndex), StringTable.ReadString(917582)), SeriesCount, ListSamples.FormatNumberValue(Alpha, StringTable.ReadString(917582)), SeriesCount, ListSamples.FormatNumberValue(Beta, StringTable.ReadString(933700)), SeriesCount, _heOutput, "", 0)
+			AutoReportModule.AppendValues(CStr(_iIndex), 0, ListSamples.FormatNumberValue(Deltas(_iIndex), StringTable.ReadString(917582)), ValuePrecision, ListSamples.FormatNumberValue(Alpha, StringTable.ReadString(917582)), ValuePrecision, ListSamples.FormatNumberValue(Beta, StringTable.ReadString(933700)), ValuePrecision, _heOutput, "", 0)
 		Next _iIndex
 		AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(1206544), 0, _heOutput, 0)
 		AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(295317), 0, _heOutput, 0)
-		AutoReportModule.AddBottomInfo1Parts(Notes(23), 0, CStr(Style), SeriesCount, _heOutput, 0)
-		AutoReportModule.AddBottomInfo1Parts(Notes(24), 0, ListSamples.FormatNumberValue(Gamma, StringTable.ReadString(917582)), SeriesCount, _heOutput, 0)
-		AutoReportModule.AddBottomInfo1Parts(Notes(25), 0, ListSamples.FormatNumberValue(Radius, StringTable.ReadString(917582)), SeriesCount, _heOutput, 0)
-		AutoReportModule.AddBottomInfo1Parts(Notes(26), 0, ListSamples.FormatNumberValue(Angle, StringTable.ReadString(917582)), SeriesCount, _heOutput, 0)
+		AutoReportModule.AddBottomInfo1Parts(Notes(23), 0, CStr(Style), ValuePrecision, _heOutput, 0)
+		AutoReportModule.AddBottomInfo1Parts(Notes(24), 0, ListSamples.FormatNumberValue(Gamma, StringTable.ReadString(917582)), ValuePrecision, _heOutput, 0)
+		AutoReportModule.AddBottomInfo1Parts(Notes(25), 0, ListSamples.FormatNumberValue(Radius, StringTable.ReadString(917582)), ValuePrecision, _heOutput, 0)
+		AutoReportModule.AddBottomInfo1Parts(Notes(26), 0, ListSamples.FormatNumberValue(Angle, StringTable.ReadString(917582)), ValuePrecision, _heOutput, 0)
 		AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(295317), 0, _heOutput, 0)
 		AutoReportModule.ApplyKeepTogetherLayout(_heOutput, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
 	End Sub

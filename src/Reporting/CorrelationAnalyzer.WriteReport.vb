@@ -30,9 +30,9 @@ Partial Friend NotInheritable Class CorrelationAnalyzer
 			If _outputMode = 0 Then
 				Dim rankText As String = ""
 				If fittedRank IsNot Nothing Then rankText = CStr(fittedRank(_pairIndex))
-				AutoReportModule.AppendValues(Aliases(Colors(_pairIndex)), 0, Aliases(Steps(_pairIndex)), 0, ListSamples.FormatNumberValue(_sampleValues(_pairIndex), StringTable.ReadString(917582)), SeriesCount, fitted, SeriesCount, CStr(_jIndex), 0, rankText, 0, _heOutput, "", 0)
+				AutoReportModule.AppendValues(Aliases(Colors(_pairIndex)), 0, Aliases(Steps(_pairIndex)), 0, ListSamples.FormatNumberValue(_sampleValues(_pairIndex), StringTable.ReadString(917582)), ValuePrecision, fitted, ValuePrecision, CStr(_jIndex), 0, rankText, 0, _heOutput, "", 0)
 			Else
-				AutoReportModule.AppendValues(Aliases(Colors(_pairIndex)), 0, Aliases(Steps(_pairIndex)), 0, ListSamples.FormatNumberValue(_sampleValues(_pairIndex), StringTable.ReadString(917582)), SeriesCount, fitted, SeriesCount, _heOutput, "", 0)
+				AutoReportModule.AppendValues(Aliases(Colors(_pairIndex)), 0, Aliases(Steps(_pairIndex)), 0, ListSamples.FormatNumberValue(_sampleValues(_pairIndex), StringTable.ReadString(917582)), ValuePrecision, fitted, ValuePrecision, _heOutput, "", 0)
 			End If
 		Next _jIndex
 		AutoReportModule.ApplyKeepTogetherLayout(_heOutput, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)

@@ -23,7 +23,7 @@ Partial Friend NotInheritable Class CorrelationAnalyzer
     ''' Numeric fields start at zero, so a count such as PointCount or _sampleCount read before it
     ''' is assigned gives 0, and loops bounded by it run no times.
     ''' </summary>
-    Dim _correlationMatrix(,) As Double, _pairIndex2(,) As Integer, XValues() As Double, PointCount As Integer, SeriesCount As Integer 'Variables and constants
+    Dim _correlationMatrix(,) As Double, _pairIndex2(,) As Integer, XValues() As Double, PointCount As Integer, ValuePrecision As Integer 'Variables and constants
     Dim YValues() As Double, Weights() As Double, Ranks() As Integer 'Variables and constants
     Dim Offsets() As Double, Thresholds() As Double, PanelWidth As Double, PanelHeight As Double 'Variables and constants
     Dim _sampleValues() As Double, Mean As Double 'Variables and constants
