@@ -103,10 +103,10 @@ Partial Friend NotInheritable Class AnalysisState
             ' line.
             If Len(_rowValues(1)) > _dataSet.Bandwidth Then
                 AutoReportModule.WriteCell(_rowValues(1), 0, Document, 2, False, False, "", StringTable.ReadString(50523), 0)
-                AutoReportModule.AppendValues("", 0, _rowValues(2), _spacing, _rowValues(3), _spacing, _rowValues(4), _spacing, _rowValues(5), _spacing, _rowValues(6), _spacing, _rowValues(7), _spacing, Document, "", 0)
+                AutoReportModule.AppendValues("", 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, Document, "", 0)
 
             Else ' Put variable name and results on same line
-                AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), _spacing, _rowValues(3), _spacing, _rowValues(4), _spacing, _rowValues(5), _spacing, _rowValues(6), _spacing, _rowValues(7), _spacing, Document, "", 0)
+                AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, Document, "", 0)
             End If
 
         Next PlotWidth

@@ -56,7 +56,7 @@ Namespace Reporting
                 ' overwritten. ScaleY starts at 0, so row 0 shows a change of 0.
                 _rowValues(5) = ListSamples.FormatNumberValue(PoissonDispersion - ScaleY, _formatStrings(13))
                 ScaleY = PoissonDispersion
-                Call AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), _spacing, _rowValues(3), _spacing, _rowValues(4), _spacing, _rowValues(5), _spacing, Document, "", 0)
+                Call AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, Document, "", 0)
 
             Next PlotWidth
             Call AutoReportModule.ApplyKeepTogetherLayout(Document, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)

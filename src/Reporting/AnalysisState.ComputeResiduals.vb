@@ -182,7 +182,7 @@ Namespace Reporting
 								AutoReportModule.Invoke(StringTable.ReadString(525881), 0, _dataSet.Caption, 0, StringTable.ReadString(58383), 0, "", 0, StringTable.ReadString(58383), 0, "", 0, Document)
 							End With
 						End If
-						AutoReportModule.AppendValues(_rowValues(1), _spacing, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), _spacing, _rowValues(5), _spacing, _rowValues(6), _spacing, Document, "", 0)
+						AutoReportModule.AppendValues(_rowValues(1), ValuePrecision, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, Document, "", 0)
 						PageNumber = PageNumber + 1
 					End With
 				Next BarCount

@@ -90,7 +90,7 @@ Namespace Reporting
                             Call AutoReportModule.Invoke(CachedValues(1), 0, CachedValues(2), 0, CachedValues(3), 0, CachedValues(4), 0, CachedValues(5), 0, CachedValues(6), 0, CachedValues(7), 0, CachedValues(8), 0, Document)
                             Call AutoReportModule.Invoke(ExtraValues(1), 0, ExtraValues(2), 0, ExtraValues(3), 0, ExtraValues(4), 0, ExtraValues(5), 0, ExtraValues(6), 0, ExtraValues(7), 0, ExtraValues(8), 0, Document)
                         End If
-                        Call AutoReportModule.AppendValues(_rowValues(1), _spacing, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), _spacing, _rowValues(5), _spacing, _rowValues(6), _spacing, _rowValues(7), _spacing, _rowValues(8), _spacing, Document, "", 0)
+                        Call AutoReportModule.AppendValues(_rowValues(1), ValuePrecision, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, _rowValues(8), ValuePrecision, Document, "", 0)
                         PageNumber = PageNumber + 1
                     End If
                 End With

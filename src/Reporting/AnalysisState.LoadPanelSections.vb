@@ -78,13 +78,13 @@ Partial Friend NotInheritable Class AnalysisState
 			Case Else
 				_dataSet.Timeout = 0 : _dataSet.StrataCount = 0 : CaptionText = ("Default")
 		End Select
-		_spacing = PanelObjects(15).V(0)
+		ValuePrecision = PanelObjects(15).V(0)
 		' A panel value of 1 maps to 0, anything else to 2; 2 selects the "Min. Max" mask in the
 		' loop below.
-		If _spacing = 1 Then
-			_spacing = 0
+		If ValuePrecision = 1 Then
+			ValuePrecision = 0
 		Else
-			_spacing = 2
+			ValuePrecision = 2
 		End If
 		TieCount = 13
 		ReDim _formatStrings(TieCount)
@@ -96,7 +96,7 @@ Partial Friend NotInheritable Class AnalysisState
 				RowIndex = PanelObjects(FontSize).V(0)
 				Select Case RowIndex
 					Case 0
-						If _spacing = 2 Then _formatStrings(PlotWidth) = ("Min. Max") Else _formatStrings(PlotWidth) = ("EMean  SD")
+						If ValuePrecision = 2 Then _formatStrings(PlotWidth) = ("Min. Max") Else _formatStrings(PlotWidth) = ("EMean  SD")
 					Case Else
 						_formatStrings(PlotWidth) = CurveFitting.BuildNumberMask(RowIndex - 1, 20, True)
 				End Select

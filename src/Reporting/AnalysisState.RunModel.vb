@@ -75,9 +75,9 @@ Partial Friend NotInheritable Class AnalysisState
             ' an empty label.
             If Len(_rowValues(1)) > _dataSet.Bandwidth Then
                 AutoReportModule.WriteCell(_rowValues(1), 0, Document, 2, False, False, "", StringTable.ReadString(50523), 0)
-                AutoReportModule.AppendValues("", 0, _rowValues(2), _spacing, _rowValues(3), _spacing, _rowValues(4), _spacing, _rowValues(5), _spacing, _rowValues(6), _spacing, _rowValues(7), _spacing, _rowValues(8), _spacing, Document, "", 0)
+                AutoReportModule.AppendValues("", 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, _rowValues(8), ValuePrecision, Document, "", 0)
             Else
-                AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), _spacing, _rowValues(3), _spacing, _rowValues(4), _spacing, _rowValues(5), _spacing, _rowValues(6), _spacing, _rowValues(7), _spacing, _rowValues(8), _spacing, Document, "", 0)
+                AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, _rowValues(8), ValuePrecision, Document, "", 0)
             End If
         Next PlotWidth
         AutoReportModule.ApplyKeepTogetherLayout(Document, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)

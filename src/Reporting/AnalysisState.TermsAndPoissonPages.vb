@@ -80,9 +80,9 @@ Namespace Reporting
 
                     AutoReportModule.WriteCell(_rowValues(1), 0, Document, 2, False, False, "", StringTable.ReadString(50523), 0)
 
-                    AutoReportModule.AppendValues("", 0, _rowValues(2), 0, _rowValues(3), _spacing, _rowValues(4), _spacing, _rowValues(5), _spacing, _rowValues(6), _spacing, Document, "", 0)
+                    AutoReportModule.AppendValues("", 0, _rowValues(2), 0, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, Document, "", 0)
                 Else
-                    AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), _spacing, _rowValues(3), _spacing, _rowValues(4), _spacing, _rowValues(5), _spacing, _rowValues(6), _spacing, Document, "", 0)
+                    AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, Document, "", 0)
                 End If
 
             Next DisplayMode
@@ -154,7 +154,7 @@ Namespace Reporting
                     If PoissonDetails(PlotWidth).VarOut > 0 Then _rowValues(8) = _dataSet.ModelKind.Terms(PoissonDetails(PlotWidth).VarOut).NameCase
                 End If
 
-                AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), _spacing, _rowValues(4), _spacing, _rowValues(5), 0, _rowValues(6), _spacing, _rowValues(7), 0, _rowValues(8), 0, Document, "", 0)
+                AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), 0, _rowValues(6), ValuePrecision, _rowValues(7), 0, _rowValues(8), 0, Document, "", 0)
 
 
             Next PlotWidth

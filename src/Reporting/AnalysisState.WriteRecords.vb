@@ -82,7 +82,7 @@ Private Sub WriteRecords()
                  Call AutoReportModule.Invoke(ExtraValues(1), 0, ExtraValues(2), 0, ExtraValues(3), 0, ExtraValues(4), 0, ExtraValues(5), 0, ExtraValues(6), 0, ExtraValues(7), 0, ExtraValues(8), 0, Document)
              End If
 
-             Call AutoReportModule.AppendValues(_rowValues(1), _spacing, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), _spacing, _rowValues(5), _spacing, _rowValues(6), _spacing, _rowValues(7), _spacing, _rowValues(8), _spacing, Document, "", 0) 
+             Call AutoReportModule.AppendValues(_rowValues(1), ValuePrecision, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, _rowValues(8), ValuePrecision, Document, "", 0) 
              PageNumber = PageNumber + 1  
            Next BarCount
 
@@ -160,7 +160,7 @@ Private Sub WriteRiskRecords()
                   Exposure = Exp(-Exposure)
                   _rowValues(7) = ListSamples.FormatNumberValue(Exposure, _formatStrings(7))
 
-                  Call AutoReportModule.AppendValues(_rowValues(1), _spacing, _rowValues(2), _spacing, _rowValues(3), _spacing, _rowValues(4), _spacing, _rowValues(5), _spacing, _rowValues(6), _spacing, _rowValues(7), _spacing, Document, "", 0) 
+                  Call AutoReportModule.AppendValues(_rowValues(1), ValuePrecision, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, Document, "", 0) 
               Next BarCount
 
            Call AutoReportModule.ApplyKeepTogetherLayout(Document, MatrixPrintHelpers.Defaults.Left, False, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)

@@ -81,9 +81,9 @@ Partial Friend NotInheritable Class AnalysisState
             ' line with an empty first column.
             If Len(_rowValues(1)) > _dataSet.Bandwidth Then
                 AutoReportModule.WriteCell(_rowValues(1), 0, Document, 2, False, False, "", StringTable.ReadString(50523), 0)
-                AutoReportModule.AppendValues("", 0, _rowValues(2), 0, _rowValues(3), _spacing, _rowValues(4), _spacing, _rowValues(5), _spacing, _rowValues(6), _spacing, Document, "", 0)
+                AutoReportModule.AppendValues("", 0, _rowValues(2), 0, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, Document, "", 0)
             Else
-                AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), _spacing, _rowValues(3), _spacing, _rowValues(4), _spacing, _rowValues(5), _spacing, _rowValues(6), _spacing, Document, "", 0)
+                AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, Document, "", 0)
             End If
 
         Next DisplayMode

@@ -58,7 +58,7 @@ Namespace Reporting
                         End If
                         ' Column order differs from the index order: the complement (5) is written
                         ' before Alpha (4).
-                        AutoReportModule.AppendValues(_rowValues(1), _spacing, _rowValues(2), _spacing, _rowValues(3), _spacing, _rowValues(5), _spacing, _rowValues(4), _spacing, Document, "", 0)
+                        AutoReportModule.AppendValues(_rowValues(1), ValuePrecision, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(4), ValuePrecision, Document, "", 0)
                         ' Updated only for written records, so the duplicate test compares against
                         ' the last row actually output.
                         PoissonSeed = .Row1

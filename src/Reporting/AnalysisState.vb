@@ -139,7 +139,7 @@ Partial Friend NotInheritable Class AnalysisState
     Private Residuals As Double()
     Private Threshold As Double
     Private Factors As Factors.FactorType()
-    Private _spacing As Integer
+    Private ValuePrecision As Integer
     Private _formatStrings As String()
     Private StartYear As Integer
     Private EndYear As Integer

@@ -27,15 +27,15 @@ Namespace Reporting
             ' _histogramIndex 2 or 3 only selects a different label for the sigma row; the value
             ' printed is the same either way.
             If _histogramIndex = 2 Or _histogramIndex = 3 Then
-                AutoReportModule.AppendValues(StringTable.ReadString(947543), 0, _parameters.Sigma(CapIndex), ColumnWidth, _headerType, "", 0)
+                AutoReportModule.AppendValues(StringTable.ReadString(947543), 0, _parameters.Sigma(CapIndex), ValuePrecision, _headerType, "", 0)
             Else
-                AutoReportModule.AppendValues(StringTable.ReadString(947588), 0, _parameters.Sigma(CapIndex), ColumnWidth, _headerType, "", 0)
+                AutoReportModule.AppendValues(StringTable.ReadString(947588), 0, _parameters.Sigma(CapIndex), ValuePrecision, _headerType, "", 0)
             End If
             ' FixedMeanInt = 1 likewise only changes the label of the mean row.
             If _parameters.FixedMeanInt = 1 Then
-                AutoReportModule.AppendValues(StringTable.ReadString(947623), 0, _parameters.Mean(CapIndex), ColumnWidth, _headerType, "", 0)
+                AutoReportModule.AppendValues(StringTable.ReadString(947623), 0, _parameters.Mean(CapIndex), ValuePrecision, _headerType, "", 0)
             Else
-                AutoReportModule.AppendValues(StringTable.ReadString(947666), 0, _parameters.Mean(CapIndex), ColumnWidth, _headerType, "", 0)
+                AutoReportModule.AppendValues(StringTable.ReadString(947666), 0, _parameters.Mean(CapIndex), ValuePrecision, _headerType, "", 0)
             End If
             ' The first table opens the keep-together sequence with BlockKind.First and the last
             ' table closes it with BlockKind.Last, with Middle for every table between. A table
@@ -83,9 +83,9 @@ Namespace Reporting
             Else
                 _cellValues(6) = StringTable.ReadString(947823)
             End If
-            AutoReportModule.AppendValues(StringTable.ReadString(9191), 0, _cellValues(1), ColumnWidth, _cellValues(4), ColumnWidth, _headerType, "", 0)
-            AutoReportModule.AppendValues(StringTable.ReadString(9084), 0, _cellValues(2), ColumnWidth, _cellValues(5), ColumnWidth, _headerType, "", 0)
-            AutoReportModule.AppendValues(StringTable.ReadString(947830), 0, _cellValues(3), ColumnWidth, _cellValues(6), ColumnWidth, _headerType, "", 0)
+            AutoReportModule.AppendValues(StringTable.ReadString(9191), 0, _cellValues(1), ValuePrecision, _cellValues(4), ValuePrecision, _headerType, "", 0)
+            AutoReportModule.AppendValues(StringTable.ReadString(9084), 0, _cellValues(2), ValuePrecision, _cellValues(5), ValuePrecision, _headerType, "", 0)
+            AutoReportModule.AppendValues(StringTable.ReadString(947830), 0, _cellValues(3), ValuePrecision, _cellValues(6), ValuePrecision, _headerType, "", 0)
             ' Only column 3 is centred; the other columns keep the default justification.
             AutoReportModule.SetColumnJustificationAt(3, MatrixPrintHelpers.Defaults.Center, _headerType)
             AutoReportModule.ApplyKeepTogetherLayout(_headerType, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Middle, ZENDEZO.Enums._Precision.Double, 1, 0.25, 0.5, 1, 0.5, 0.5, 0.5, 0.5, 0.25, 0.25, 0.25, 0.5, 0.5)
@@ -126,7 +126,7 @@ Namespace Reporting
                 _rawValues(4) = StringTable.ReadString(947823)
                 _rawValues(5) = StringTable.ReadString(947823)
             End If
-            AutoReportModule.AppendValues(StringTable.ReadString(948135), 0, _cellValues(1), ColumnWidth, _rawValues(1), ColumnWidth, _rawValues(2), ColumnWidth, _rawValues(3), ColumnWidth, _rawValues(4), ColumnWidth, _rawValues(5), ColumnWidth, _headerType, "", 0)
+            AutoReportModule.AppendValues(StringTable.ReadString(948135), 0, _cellValues(1), ValuePrecision, _rawValues(1), ValuePrecision, _rawValues(2), ValuePrecision, _rawValues(3), ValuePrecision, _rawValues(4), ValuePrecision, _rawValues(5), ValuePrecision, _headerType, "", 0)
             AutoReportModule.ScaleColumnSpacing(5, 2, _headerType)
             ' Set only here and not reset later in this method.
             _headerType.AutoReport.LinesOnReportAdjustment = 15
@@ -153,7 +153,7 @@ Namespace Reporting
                 _rawValues(4) = StringTable.ReadString(947823)
                 _rawValues(5) = StringTable.ReadString(947823)
             End If
-            AutoReportModule.AppendValues(StringTable.ReadString(948283), 0, _cellValues(2), ColumnWidth, _rawValues(1), ColumnWidth, _rawValues(2), ColumnWidth, _rawValues(3), ColumnWidth, _rawValues(4), ColumnWidth, _rawValues(5), ColumnWidth, _headerType, "", 0)
+            AutoReportModule.AppendValues(StringTable.ReadString(948283), 0, _cellValues(2), ValuePrecision, _rawValues(1), ValuePrecision, _rawValues(2), ValuePrecision, _rawValues(3), ValuePrecision, _rawValues(4), ValuePrecision, _rawValues(5), ValuePrecision, _headerType, "", 0)
             AutoReportModule.ScaleColumnSpacing(5, 2, _headerType)
             AutoReportModule.ApplyKeepTogetherLayout(_headerType, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Middle, ZENDEZO.Enums._Precision.Double, 1, 0.25, 0.5, 1, 0.5, 0.5, 0.5, 0.5, 0.25, 0.25, 0.25, 0.5, 0.5)
 
@@ -183,7 +183,7 @@ Namespace Reporting
                 _rawValues(4) = StringTable.ReadString(947823)
                 _rawValues(5) = StringTable.ReadString(947823)
             End If
-            AutoReportModule.AppendValues(StringTable.ReadString(948460), 0, _rawValues(1), ColumnWidth, _rawValues(2), ColumnWidth, _rawValues(3), ColumnWidth, _rawValues(4), ColumnWidth, _rawValues(5), ColumnWidth, _headerType, "", 0)
+            AutoReportModule.AppendValues(StringTable.ReadString(948460), 0, _rawValues(1), ValuePrecision, _rawValues(2), ValuePrecision, _rawValues(3), ValuePrecision, _rawValues(4), ValuePrecision, _rawValues(5), ValuePrecision, _headerType, "", 0)
             ' The total table has no limit column, one fewer than the two tables before it, so its
             ' spacing starts at column 4 instead of 5.
             AutoReportModule.ScaleColumnSpacing(4, 2, _headerType)
@@ -220,7 +220,7 @@ Namespace Reporting
                 _rawValues(4) = StringTable.ReadString(947823)
                 _rawValues(5) = StringTable.ReadString(947823)
             End If
-            AutoReportModule.AppendValues(StringTable.ReadString(948664), 0, _rawValues(0), ColumnWidth, _rawValues(1), ColumnWidth, _rawValues(2), ColumnWidth, _rawValues(3), ColumnWidth, _rawValues(4), ColumnWidth, _rawValues(5), ColumnWidth, _headerType, "", 0)
+            AutoReportModule.AppendValues(StringTable.ReadString(948664), 0, _rawValues(0), ValuePrecision, _rawValues(1), ValuePrecision, _rawValues(2), ValuePrecision, _rawValues(3), ValuePrecision, _rawValues(4), ValuePrecision, _rawValues(5), ValuePrecision, _headerType, "", 0)
             AutoReportModule.ScaleColumnSpacing(5, 1.1, _headerType)
             AutoReportModule.ApplyKeepTogetherLayout(_headerType, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Middle, ZENDEZO.Enums._Precision.Double, 1, 0.25, 0.5, 1, 0.5, 0.5, 0.5, 0.5, 0.25, 0.25, 0.25, 0.5, 0.5)
 
@@ -275,12 +275,12 @@ Namespace Reporting
             Else
                 _rawValues(8) = StringTable.ReadString(947823)
             End If
-            AutoReportModule.AppendValues(StringTable.ReadString(948899), 0, _rawValues(1), ColumnWidth, _rawValues(2), ColumnWidth, _rawValues(3), ColumnWidth, _headerType, "", 0)
-            AutoReportModule.AppendValues(StringTable.ReadString(948928), 0, _rawValues(4), ColumnWidth, _rawValues(5), ColumnWidth, _rawValues(6), ColumnWidth, _headerType, "", 0)
-            AutoReportModule.AppendValues(StringTable.ReadString(948959), 0, _rawValues(7), ColumnWidth, _headerType, "", 0)
-            AutoReportModule.AppendValues(StringTable.ReadString(948966), 0, _rawValues(8), ColumnWidth, _headerType, "", 0)
-            AutoReportModule.AppendValues(StringTable.ReadString(948973), 0, _rawValues(9), ColumnWidth, _headerType, "", 0)
-            AutoReportModule.AppendValues(StringTable.ReadString(948980), 0, _rawValues(10), ColumnWidth, _headerType, "", 0)
+            AutoReportModule.AppendValues(StringTable.ReadString(948899), 0, _rawValues(1), ValuePrecision, _rawValues(2), ValuePrecision, _rawValues(3), ValuePrecision, _headerType, "", 0)
+            AutoReportModule.AppendValues(StringTable.ReadString(948928), 0, _rawValues(4), ValuePrecision, _rawValues(5), ValuePrecision, _rawValues(6), ValuePrecision, _headerType, "", 0)
+            AutoReportModule.AppendValues(StringTable.ReadString(948959), 0, _rawValues(7), ValuePrecision, _headerType, "", 0)
+            AutoReportModule.AppendValues(StringTable.ReadString(948966), 0, _rawValues(8), ValuePrecision, _headerType, "", 0)
+            AutoReportModule.AppendValues(StringTable.ReadString(948973), 0, _rawValues(9), ValuePrecision, _headerType, "", 0)
+            AutoReportModule.AppendValues(StringTable.ReadString(948980), 0, _rawValues(10), ValuePrecision, _headerType, "", 0)
             AutoReportModule.ApplyKeepTogetherLayout(_headerType, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Middle, ZENDEZO.Enums._Precision.Double, 1, 0.25, 0.5, 1, 0.5, 0.5, 0.5, 0.5, 0.25, 0.25, 0.25, 0.5, 0.5)
 
             AutoReportModule.SetReportTitleOnly(StringTable.ReadString(726807), 0, _headerType)
@@ -299,10 +299,10 @@ Namespace Reporting
             _rawValues(7) = _snapshotD
             _rawValues(8) = _snapshotE
             _rawValues(9) = _snapshotF
-            AutoReportModule.AppendValues(StringTable.ReadString(328172), 0, _rawValues(1), ColumnWidth, _rawValues(2), ColumnWidth, _rawValues(3), ColumnWidth, _headerType, "", 0)
-            AutoReportModule.AppendValues(StringTable.ReadString(905492), 0, _rawValues(1), ColumnWidth, _rawValues(4), ColumnWidth, _rawValues(5), ColumnWidth, _headerType, "", 0)
-            AutoReportModule.AppendValues(StringTable.ReadString(949051), 0, _rawValues(1), ColumnWidth, _rawValues(6), ColumnWidth, _rawValues(7), ColumnWidth, _headerType, "", 0)
-            AutoReportModule.AppendValues(StringTable.ReadString(949080), 0, _rawValues(1), ColumnWidth, _rawValues(8), ColumnWidth, _rawValues(9), ColumnWidth, _headerType, "", 0)
+            AutoReportModule.AppendValues(StringTable.ReadString(328172), 0, _rawValues(1), ValuePrecision, _rawValues(2), ValuePrecision, _rawValues(3), ValuePrecision, _headerType, "", 0)
+            AutoReportModule.AppendValues(StringTable.ReadString(905492), 0, _rawValues(1), ValuePrecision, _rawValues(4), ValuePrecision, _rawValues(5), ValuePrecision, _headerType, "", 0)
+            AutoReportModule.AppendValues(StringTable.ReadString(949051), 0, _rawValues(1), ValuePrecision, _rawValues(6), ValuePrecision, _rawValues(7), ValuePrecision, _headerType, "", 0)
+            AutoReportModule.AppendValues(StringTable.ReadString(949080), 0, _rawValues(1), ValuePrecision, _rawValues(8), ValuePrecision, _rawValues(9), ValuePrecision, _headerType, "", 0)
             AutoReportModule.ApplyKeepTogetherLayout(_headerType, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Last, ZENDEZO.Enums._Precision.Double, 1, 0.25, 0.5, 1, 0.5, 0.5, 0.5, 0.5, 0.25, 0.25, 0.25, 0.5, 0.5)
         End Sub
 

@@ -56,14 +56,14 @@ Namespace Reporting
             Else
                 StatusLabel = StringTable.ReadString(949271)
             End If
-            Call AutoReportModule.AppendValues(StringTable.ReadString(918330), 0, _cellValues(3), ColumnWidth, _cellValues(4), ColumnWidth, StatusLabel, 0, _headerType, "", 0)
+            Call AutoReportModule.AppendValues(StringTable.ReadString(918330), 0, _cellValues(3), ValuePrecision, _cellValues(4), ValuePrecision, StatusLabel, 0, _headerType, "", 0)
 
             If ValueF < Threshold Then
                 StatusLabel = StringTable.ReadString(949216)
             Else
                 StatusLabel = StringTable.ReadString(949271)
             End If
-            Call AutoReportModule.AppendValues(StringTable.ReadString(842562), 0, _cellValues(5), ColumnWidth, _cellValues(6), ColumnWidth, StatusLabel, 0, _headerType, "", 0)
+            Call AutoReportModule.AppendValues(StringTable.ReadString(842562), 0, _cellValues(5), ValuePrecision, _cellValues(6), ValuePrecision, StatusLabel, 0, _headerType, "", 0)
 
             If SecondValue < Threshold Then
                 StatusLabel = StringTable.ReadString(949216)
@@ -72,7 +72,7 @@ Namespace Reporting
             End If
             ' The chi-square pair sits in slots 1 and 2 but is written as the last row, after the
             ' other two tests.
-            Call AutoReportModule.AppendValues(StringTable.ReadString(316863), 0, _cellValues(1), ColumnWidth, _cellValues(2), ColumnWidth, StatusLabel, 0, _headerType, "", 0)
+            Call AutoReportModule.AppendValues(StringTable.ReadString(316863), 0, _cellValues(1), ValuePrecision, _cellValues(2), ValuePrecision, StatusLabel, 0, _headerType, "", 0)
 
             StatusLabel = ""
 
@@ -107,7 +107,7 @@ Namespace Reporting
             ' FirstValue appears again here with format 933700 rather than 949187.
             _cellValues(9) = ListSamples.FormatNumberValue(FirstValue, StringTable.ReadString(933700))
 
-            Call AutoReportModule.AppendValues(StringTable.ReadString(525888), 0, StringTable.ReadString(50523), 0, _cellValues(3), ColumnWidth, _cellValues(4), ColumnWidth, _cellValues(5), ColumnWidth, _cellValues(6), ColumnWidth, _cellValues(7), ColumnWidth, _cellValues(8), ColumnWidth, _cellValues(9), ColumnWidth, _headerType, "", 0)
+            Call AutoReportModule.AppendValues(StringTable.ReadString(525888), 0, StringTable.ReadString(50523), 0, _cellValues(3), ValuePrecision, _cellValues(4), ValuePrecision, _cellValues(5), ValuePrecision, _cellValues(6), ValuePrecision, _cellValues(7), ValuePrecision, _cellValues(8), ValuePrecision, _cellValues(9), ValuePrecision, _headerType, "", 0)
 
             Call AutoReportModule.SetColumnJustificationAt(2, MatrixPrintHelpers.Defaults.Left, _headerType)
             Call AutoReportModule.ApplyKeepTogetherLayout(_headerType, MatrixPrintHelpers.Defaults.Center, True, "", "", AutoReportModule.BlockKind.Detail, ZENDEZO.Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)

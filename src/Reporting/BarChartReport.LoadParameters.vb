@@ -442,11 +442,11 @@ Partial Friend NotInheritable Class BarChartReport
         _parameters.RowStop = _parameters.NumRows
 
         'call row panel Same worksheet or new spreadsheet
-        ColumnWidth = _panelObjects(45).V(0)
-        If ColumnWidth = 1 Then
-            ColumnWidth = 0
+        ValuePrecision = _panelObjects(45).V(0)
+        If ValuePrecision = 1 Then
+            ValuePrecision = 0
         Else
-            ColumnWidth = 2
+            ValuePrecision = 2
         End If
 
         ' The order matters here: reset the document, set up output and titles, then build the

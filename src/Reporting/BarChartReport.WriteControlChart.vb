@@ -27,11 +27,11 @@ Namespace Reporting
             ChartHelpers.PollForCancel()
 
             AutoReportModule.SetReportTitleOnly(StringTable.ReadString(947020) & _measureName, 0, _headerType)
-            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(947067) & _backupPath, 0, _excludedIndexes(CapIndex), ColumnWidth, _headerType, 3)
+            AutoReportModule.AppendFormattedNumber(StringTable.ReadString(947067) & _backupPath, 0, _excludedIndexes(CapIndex), ValuePrecision, _headerType, 3)
             AutoReportModule.Invoke(StringTable.ReadString(947088), 0, StringTable.ReadString(837840), 0, _headerType)
-            AutoReportModule.AppendValues(StringTable.ReadString(947119), 0, _centerValues(CapIndex, 1), ColumnWidth, _headerType, "", 0)
+            AutoReportModule.AppendValues(StringTable.ReadString(947119), 0, _centerValues(CapIndex, 1), ValuePrecision, _headerType, "", 0)
             If _parameters.FixedMeanInt = 1 Then
-                AutoReportModule.AppendValues(StringTable.ReadString(947166), 0, _centerValues(CapIndex, 0), ColumnWidth, _headerType, "", 0)
+                AutoReportModule.AppendValues(StringTable.ReadString(947166), 0, _centerValues(CapIndex, 0), ValuePrecision, _headerType, "", 0)
             End If
             ' Rows are appended first and each block is laid out only afterwards, so this call
             ' must follow the rows it keeps together.
@@ -49,7 +49,7 @@ Namespace Reporting
             Else
                 StatusLabel = ""
             End If
-            AutoReportModule.AppendValues(StringTable.ReadString(947272) & StatusLabel, 0, _matrixA(CapIndex, 2), ColumnWidth, _leftGrid(CapIndex, 2), ColumnWidth, _headerType, "", 0)
+            AutoReportModule.AppendValues(StringTable.ReadString(947272) & StatusLabel, 0, _matrixA(CapIndex, 2), ValuePrecision, _leftGrid(CapIndex, 2), ValuePrecision, _headerType, "", 0)
 
             ' When _chartVariant is 2, the column-3 row is left out and the column-1 row uses a
             ' different caption.
@@ -59,7 +59,7 @@ Namespace Reporting
                 Else
                     StatusLabel = ""
                 End If
-                AutoReportModule.AppendValues(StringTable.ReadString(947301) & StatusLabel, 0, _meanTable(CapIndex, 3), ColumnWidth, _leftGrid(CapIndex, 3), ColumnWidth, _headerType, "", 0)
+                AutoReportModule.AppendValues(StringTable.ReadString(947301) & StatusLabel, 0, _meanTable(CapIndex, 3), ValuePrecision, _leftGrid(CapIndex, 3), ValuePrecision, _headerType, "", 0)
             End If
 
             If _columnIndex2 = 1 Then
@@ -68,15 +68,15 @@ Namespace Reporting
                 StatusLabel = ""
             End If
             If _chartVariant = 2 Then
-                AutoReportModule.AppendValues(StringTable.ReadString(864055) & StatusLabel, 0, _meanTable(CapIndex, 1), ColumnWidth, _leftGrid(CapIndex, 1), ColumnWidth, _headerType, "", 0)
+                AutoReportModule.AppendValues(StringTable.ReadString(864055) & StatusLabel, 0, _meanTable(CapIndex, 1), ValuePrecision, _leftGrid(CapIndex, 1), ValuePrecision, _headerType, "", 0)
             Else
-                AutoReportModule.AppendValues(StringTable.ReadString(947356) & StatusLabel, 0, _meanTable(CapIndex, 1), ColumnWidth, _leftGrid(CapIndex, 1), ColumnWidth, _headerType, "", 0)
+                AutoReportModule.AppendValues(StringTable.ReadString(947356) & StatusLabel, 0, _meanTable(CapIndex, 1), ValuePrecision, _leftGrid(CapIndex, 1), ValuePrecision, _headerType, "", 0)
             End If
 
             ' The column-0 row appears only for histogram settings 2 and 3, with its left value
             ' cell left blank.
             If _histogramIndex = 2 Or _histogramIndex = 3 Then
-                AutoReportModule.AppendValues(StringTable.ReadString(947407), 0, "", 0, _leftGrid(CapIndex, 0), ColumnWidth, _headerType, "", 0)
+                AutoReportModule.AppendValues(StringTable.ReadString(947407), 0, "", 0, _leftGrid(CapIndex, 0), ValuePrecision, _headerType, "", 0)
             End If
 
             AutoReportModule.AddFooterText(StringTable.ReadString(947438), 0, _headerType, 0)

@@ -65,9 +65,9 @@ Partial Friend NotInheritable Class BarChartReport
 	Dim _dataMax As Double
 	Dim _weightedSum As Double
 	''' <summary>
-	''' ColumnWidth and _columnWidth are likewise separate storage.
+	''' Precision of the written values: 0 (Double) or 2 (Single).
 	''' </summary>
-	Dim ColumnWidth As Integer
+	Dim ValuePrecision As Integer
 	Dim LastIndex As Integer
 	Dim _subgroupIndexes As Integer()
 	Dim _ratioValue As Double

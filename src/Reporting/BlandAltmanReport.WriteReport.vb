@@ -148,7 +148,7 @@ Namespace Reporting
                 ' Choose is 1-based: index 1 gives an empty cell, 2 and 3 give the two decision
                 ' texts, and any other value gives Nothing. ClassifyBound is called just before
                 ' with _selectedIndex as an argument, so keep that call ahead of this row.
-                AutoReportModule.AppendValues(StringTable.ReadString(918330), 0, _panelData(1), _sampleSize, _panelData(2), _sampleSize, Choose(_selectedIndex, "", StringTable.ReadString(822551), StringTable.ReadString(822504)), 0, _stainType, "", 0)
+                AutoReportModule.AppendValues(StringTable.ReadString(918330), 0, _panelData(1), ValuePrecision, _panelData(2), ValuePrecision, Choose(_selectedIndex, "", StringTable.ReadString(822551), StringTable.ReadString(822504)), 0, _stainType, "", 0)
                 AutoReportModule.SetColumnJustificationAt(4, MatrixPrintHelpers.Defaults.Left, _stainType)
                 ' Column 4 is set to left justification before this call, so the decision text
                 ' stays left-aligned when the table is laid out.

@@ -6,7 +6,7 @@ Partial Friend NotInheritable Class BlandAltmanReport
     Dim _subjectCount As Integer
     Dim _diffValues As Double()
 
-    Dim _sampleSize As Integer
+    Dim ValuePrecision As Integer
 
     Dim _title As String
     Dim _xLabel As String
@@ -105,10 +105,10 @@ Partial Friend NotInheritable Class BlandAltmanReport
         InitRulers()
         StringTables2.LoadStringTable(procId, _sectionNotes)
 
-        _title = ListSamples.BuildPatternForLevel(_panelObjects(7).V(0), _sampleSize)
-        _xLabel = ListSamples.BuildPatternForLevel(_panelObjects(9).V(0), _sampleSize)
-        _unitLabel = ListSamples.BuildPatternForLevel(_panelObjects(10).V(0), _sampleSize)
-        _yLabel = ListSamples.BuildPatternForLevel(_panelObjects(8).V(0), _sampleSize)
+        _title = ListSamples.BuildPatternForLevel(_panelObjects(7).V(0), ValuePrecision)
+        _xLabel = ListSamples.BuildPatternForLevel(_panelObjects(9).V(0), ValuePrecision)
+        _unitLabel = ListSamples.BuildPatternForLevel(_panelObjects(10).V(0), ValuePrecision)
+        _yLabel = ListSamples.BuildPatternForLevel(_panelObjects(8).V(0), ValuePrecision)
         ReDim _method1Columns(0)
         ReDim _method2Columns(0)
         _pageWidth = CInt(_panelObjects(14).V(0))
@@ -193,11 +193,11 @@ Partial Friend NotInheritable Class BlandAltmanReport
         _analysis.NumRows = ProcDataHelpers.GetNonEmptyRowCount()
 
 
-        _sampleSize = 2
-        If _sampleSize = 1 Then
-            _sampleSize = 0
+        ValuePrecision = 2
+        If ValuePrecision = 1 Then
+            ValuePrecision = 0
         Else
-            _sampleSize = 2
+            ValuePrecision = 2
         End If
         _analysis.Alpha = SpecialFunctions.ToDouble2(_panelObjects(41).V(0))
 

@@ -52,11 +52,11 @@ Partial Friend NotInheritable Class BoxPlotBuilder4
         ResultSummary = StringTable.ReadString(560258)
         'Print Summary REPORT
         'At each level of alpha.
-        MultiGroupAnalysis.WriteBootstrapTableWithExtraRow(StringTable.ReadString(834020), ResultTextTwo, ResultSummary, SeriesItems(0).Boot.T2B.Diff, SeriesItems(0).Boot.NAlphas, SeriesItems(0).Boot.Alpha, EndRow, HeSettings)
+        MultiGroupAnalysis.WriteBootstrapTableWithExtraRow(StringTable.ReadString(834020), ResultTextTwo, ResultSummary, SeriesItems(0).Boot.T2B.Diff, SeriesItems(0).Boot.NAlphas, SeriesItems(0).Boot.Alpha, ValuePrecision, HeSettings)
 
-        MultiGroupAnalysis.WriteBootstrapTableWithExtraRow(StringTable.ReadString(1134757), ResultTextTwo, ResultSummary, SeriesItems(0).Boot.T2B.M1, SeriesItems(0).Boot.NAlphas, SeriesItems(0).Boot.Alpha, EndRow, HeSettings)
+        MultiGroupAnalysis.WriteBootstrapTableWithExtraRow(StringTable.ReadString(1134757), ResultTextTwo, ResultSummary, SeriesItems(0).Boot.T2B.M1, SeriesItems(0).Boot.NAlphas, SeriesItems(0).Boot.Alpha, ValuePrecision, HeSettings)
 
-        MultiGroupAnalysis.WriteBootstrapTableWithExtraRow(StringTable.ReadString(1134770), ResultTextTwo, ResultSummary, SeriesItems(0).Boot.T2B.M2, SeriesItems(0).Boot.NAlphas, SeriesItems(0).Boot.Alpha, EndRow, HeSettings)
+        MultiGroupAnalysis.WriteBootstrapTableWithExtraRow(StringTable.ReadString(1134770), ResultTextTwo, ResultSummary, SeriesItems(0).Boot.T2B.M2, SeriesItems(0).Boot.NAlphas, SeriesItems(0).Boot.Alpha, ValuePrecision, HeSettings)
 
 		' CL_Type 0 selects one folder text; any other value selects the other.
 		If SeriesItems(0).Boot.CL_Type = 0 Then

@@ -43,10 +43,10 @@ Partial Friend NotInheritable Class BoxPlotBuilder4
             GoTo ReportFailure
         End If
 
-        ReportPrefix = ListSamples.BuildPatternForLevel(PanelObjects(151).V(0), EndRow)
-        FirstGroupLabel = ListSamples.BuildPatternForLevel(PanelObjects(153).V(0), EndRow)
-        ResultTextOne = ListSamples.BuildPatternForLevel(PanelObjects(154).V(0), EndRow)
-        SecondGroupLabel = ListSamples.BuildPatternForLevel(PanelObjects(152).V(0), EndRow)
+        ReportPrefix = ListSamples.BuildPatternForLevel(PanelObjects(151).V(0), ValuePrecision)
+        FirstGroupLabel = ListSamples.BuildPatternForLevel(PanelObjects(153).V(0), ValuePrecision)
+        ResultTextOne = ListSamples.BuildPatternForLevel(PanelObjects(154).V(0), ValuePrecision)
+        SecondGroupLabel = ListSamples.BuildPatternForLevel(PanelObjects(152).V(0), ValuePrecision)
 
         InputType = CType(PanelObjects(122).V(0), ZENDEZO.Enums._InputType)
 
@@ -122,11 +122,11 @@ Partial Friend NotInheritable Class BoxPlotBuilder4
         EndIndex = LastIndex
         ScaleFactor = SpecialFunctions.ToDouble2(PanelObjects(69).V(0))
 
-        EndRow = 0
-        If EndRow = 1 Then
-            EndRow = 0
+        ValuePrecision = 0
+        If ValuePrecision = 1 Then
+            ValuePrecision = 0
         Else
-            EndRow = 2
+            ValuePrecision = 2
         End If
 
         LowerLimit = SpecialFunctions.ToDouble2(PanelObjects(70).V(0))

@@ -33,7 +33,7 @@ Namespace Reporting
         Private MaxValue As Double
         Private AxisLabel As String
         Private StartRow As Integer
-        Private EndRow As Integer
+        Private ValuePrecision As Integer
         Private ReportName As String
         Private ReportPrefix As String
         Private FirstGroupLabel As String

@@ -36,18 +36,18 @@ Namespace Reporting
 
             ' A panel value of 1 maps to 0 and any other value to 2. The result selects the number
             ' pattern and is passed with every numeric cell.
-            _selectedIndex = CInt(_panelObjects(13).V(0))
-            If _selectedIndex = 1 Then
-                _selectedIndex = 0
+            ValuePrecision = CInt(_panelObjects(13).V(0))
+            If ValuePrecision = 1 Then
+                ValuePrecision = 0
             Else
-                _selectedIndex = 2
+                ValuePrecision = 2
             End If
 
             ' All working state for this report is held in _sectionItems(0).
             With _sectionItems(0)
 
-                .Note = ListSamples.BuildPatternForLevel(_panelObjects(15).V(0), _selectedIndex)
-                .Tag = ListSamples.BuildPatternForLevel(_panelObjects(16).V(0), _selectedIndex)
+                .Note = ListSamples.BuildPatternForLevel(_panelObjects(15).V(0), ValuePrecision)
+                .Tag = ListSamples.BuildPatternForLevel(_panelObjects(16).V(0), ValuePrecision)
                 .Subject = StringTable.ReadString(560267)
                 .SplineOrder = CInt(_panelObjects(17).V(0))
                 ' TailLevel is the longest cluster label kept on the same row as its numbers in
@@ -509,7 +509,7 @@ Namespace Reporting
                 _tags(4) = ListSamples.FormatNumberValue(.ClusterOne.SDP(1), .Note)
                 _tags(5) = ListSamples.FormatNumberValue(.ClusterOne.CIP(1).Lower, .Note)
                 _tags(6) = ListSamples.FormatNumberValue(.ClusterOne.CIP(1).Upper, .Note)
-                Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), _selectedIndex, _tags(4), _selectedIndex, _tags(5), _selectedIndex, _tags(6), _selectedIndex, _header, "", 0)
+                Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), ValuePrecision, _tags(4), ValuePrecision, _tags(5), ValuePrecision, _tags(6), ValuePrecision, _header, "", 0)
 
                 ReDim _tags(7)
                 _tags(1) = StringTable.ReadString(1042161)
@@ -518,7 +518,7 @@ Namespace Reporting
                 _tags(4) = ListSamples.FormatNumberValue(.ClusterOne.SDP(2), .Note)
                 _tags(5) = ListSamples.FormatNumberValue(.ClusterOne.CIP(2).Lower, .Note)
                 _tags(6) = ListSamples.FormatNumberValue(.ClusterOne.CIP(2).Upper, .Note)
-                Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), _selectedIndex, _tags(4), _selectedIndex, _tags(5), _selectedIndex, _tags(6), _selectedIndex, _header, "", 0)
+                Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), ValuePrecision, _tags(4), ValuePrecision, _tags(5), ValuePrecision, _tags(6), ValuePrecision, _header, "", 0)
 
                 ReDim _tags(7)
                 _tags(1) = StringTable.ReadString(1042196)
@@ -527,13 +527,13 @@ Namespace Reporting
                 _tags(4) = ListSamples.FormatNumberValue(.ClusterOne.SDDiff, .Note)
                 _tags(5) = ListSamples.FormatNumberValue(.ClusterOne.CIDiff.Lower, .Note)
                 _tags(6) = ListSamples.FormatNumberValue(.ClusterOne.CIDiff.Upper, .Note)
-                Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), _selectedIndex, _tags(4), _selectedIndex, _tags(5), _selectedIndex, _tags(6), _selectedIndex, _header, "", 0)
+                Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), ValuePrecision, _tags(4), ValuePrecision, _tags(5), ValuePrecision, _tags(6), ValuePrecision, _header, "", 0)
 
                 ' ReDim clears _tags, so this row shows only its label and the value in column 3.
                 ReDim _tags(7)
                 _tags(1) = StringTable.ReadString(1046855)
                 _tags(3) = ListSamples.FormatNumberValue(.ClusterOne.COV, .Note)
-                Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), _selectedIndex, _tags(4), _selectedIndex, _tags(5), _selectedIndex, _tags(6), _selectedIndex, _header, "", 0)
+                Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), ValuePrecision, _tags(4), ValuePrecision, _tags(5), ValuePrecision, _tags(6), ValuePrecision, _header, "", 0)
 
                 Call AutoReportModule.AddFooterText(StringTable.ReadString(1042268), 0, _header, 0)
                 Call AutoReportModule.ApplyKeepTogetherLayout(_header, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
@@ -551,7 +551,7 @@ Namespace Reporting
                 _tags(4) = ListSamples.FormatNumberValue(.ClusterTwo.SDP(1), .Note)
                 _tags(5) = ListSamples.FormatNumberValue(.ClusterTwo.CIP(1).Lower, .Note)
                 _tags(6) = ListSamples.FormatNumberValue(.ClusterTwo.CIP(1).Upper, .Note)
-                Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), _selectedIndex, _tags(4), _selectedIndex, _tags(5), _selectedIndex, _tags(6), _selectedIndex, _header, "", 0)
+                Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), ValuePrecision, _tags(4), ValuePrecision, _tags(5), ValuePrecision, _tags(6), ValuePrecision, _header, "", 0)
 
                 ReDim _tags(7)
                 _tags(1) = StringTable.ReadString(1042521)
@@ -560,7 +560,7 @@ Namespace Reporting
                 _tags(4) = ListSamples.FormatNumberValue(.ClusterTwo.SDP(2), .Note)
                 _tags(5) = ListSamples.FormatNumberValue(.ClusterTwo.CIP(2).Lower, .Note)
                 _tags(6) = ListSamples.FormatNumberValue(.ClusterTwo.CIP(2).Upper, .Note)
-                Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), _selectedIndex, _tags(4), _selectedIndex, _tags(5), _selectedIndex, _tags(6), _selectedIndex, _header, "", 0)
+                Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), ValuePrecision, _tags(4), ValuePrecision, _tags(5), ValuePrecision, _tags(6), ValuePrecision, _header, "", 0)
 
                 ReDim _tags(7)
                 _tags(1) = StringTable.ReadString(1042556)
@@ -569,12 +569,12 @@ Namespace Reporting
                 _tags(4) = ListSamples.FormatNumberValue(.ClusterTwo.SDDiff, .Note)
                 _tags(5) = ListSamples.FormatNumberValue(.ClusterTwo.CIDiff.Lower, .Note)
                 _tags(6) = ListSamples.FormatNumberValue(.ClusterTwo.CIDiff.Upper, .Note)
-                Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), _selectedIndex, _tags(4), _selectedIndex, _tags(5), _selectedIndex, _tags(6), _selectedIndex, _header, "", 0)
+                Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), ValuePrecision, _tags(4), ValuePrecision, _tags(5), ValuePrecision, _tags(6), ValuePrecision, _header, "", 0)
 
                 ReDim _tags(7)
                 _tags(1) = StringTable.ReadString(1046896)
                 _tags(3) = ListSamples.FormatNumberValue(.ClusterTwo.COV, .Note)
-                Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), _selectedIndex, _tags(4), _selectedIndex, _tags(5), _selectedIndex, _tags(6), _selectedIndex, _header, "", 0)
+                Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), ValuePrecision, _tags(4), ValuePrecision, _tags(5), ValuePrecision, _tags(6), ValuePrecision, _header, "", 0)
 
                 Call AutoReportModule.AddFooterText(StringTable.ReadString(1046937), 0, _header, 0)
                 Call AutoReportModule.ApplyKeepTogetherLayout(_header, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
@@ -592,7 +592,7 @@ Namespace Reporting
                 ' The p-value uses the Tag pattern; the other numbers use Note.
                 _tags(4) = ListSamples.FormatNumberValue(.ClusterOne.ProbZ, .Tag)
                 _tags(5) = .ClusterOne.Decision
-                Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), _selectedIndex, _tags(4), _selectedIndex, _tags(5), 0, _header, "", 0)
+                Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), ValuePrecision, _tags(4), ValuePrecision, _tags(5), 0, _header, "", 0)
 
                 ReDim _tags(7)
                 _tags(1) = StringTable.ReadString(1042912)
@@ -600,7 +600,7 @@ Namespace Reporting
                 _tags(3) = ListSamples.FormatNumberValue(.ClusterTwo.Z, .Note)
                 _tags(4) = ListSamples.FormatNumberValue(.ClusterTwo.ProbZ, .Tag)
                 _tags(5) = .ClusterTwo.Decision
-                Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), _selectedIndex, _tags(4), _selectedIndex, _tags(5), 0, _header, "", 0)
+                Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), ValuePrecision, _tags(4), ValuePrecision, _tags(5), 0, _header, "", 0)
 
                 Call AutoReportModule.ApplyKeepTogetherLayout(_header, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
 
@@ -621,7 +621,7 @@ Namespace Reporting
                 _tags(5) = ListSamples.FormatNumberValue(.ClusterOne.EDiff.LowBound, .Subject)
                 _tags(6) = ListSamples.FormatNumberValue(.ClusterOne.EDiff.UpBound, .Subject)
                 _tags(7) = .ClusterOne.EDiff.Decision
-                Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), _selectedIndex, _tags(4), _selectedIndex, _tags(5), _selectedIndex, _tags(6), _selectedIndex, _tags(7), _selectedIndex, _header, "", 0)
+                Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), ValuePrecision, _tags(4), ValuePrecision, _tags(5), ValuePrecision, _tags(6), ValuePrecision, _tags(7), ValuePrecision, _header, "", 0)
 
                 ReDim _tags(8)
                 _tags(1) = StringTable.ReadString(1044695)
@@ -631,7 +631,7 @@ Namespace Reporting
                 _tags(5) = ListSamples.FormatNumberValue(.ClusterTwo.EDiff.LowBound, .Subject)
                 _tags(6) = ListSamples.FormatNumberValue(.ClusterTwo.EDiff.UpBound, .Subject)
                 _tags(7) = .ClusterTwo.EDiff.Decision
-                Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), _selectedIndex, _tags(4), _selectedIndex, _tags(5), _selectedIndex, _tags(6), _selectedIndex, _tags(7), _selectedIndex, _header, "", 0)
+                Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), ValuePrecision, _tags(4), ValuePrecision, _tags(5), ValuePrecision, _tags(6), ValuePrecision, _tags(7), ValuePrecision, _header, "", 0)
 
                 Call AutoReportModule.AddFooterText(StringTable.ReadString(17883), 0, _header, 0)
                 Call AutoReportModule.AddFooterText(StringTable.ReadString(1044396), 0, _header, 0)
@@ -655,7 +655,7 @@ Namespace Reporting
                 _tags(5) = ListSamples.FormatNumberValue(.ClusterOne.EDiff.LowBound, .Subject)
                 _tags(6) = ListSamples.FormatNumberValue(.ClusterOne.EDiff.UpBound, .Subject)
                 _tags(7) = .ClusterOne.EDiff.Decision1
-                Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), _selectedIndex, _tags(4), _selectedIndex, _tags(5), _selectedIndex, _tags(6), _selectedIndex, _tags(7), _selectedIndex, _header, "", 0)
+                Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), ValuePrecision, _tags(4), ValuePrecision, _tags(5), ValuePrecision, _tags(6), ValuePrecision, _tags(7), ValuePrecision, _header, "", 0)
 
                 ReDim _tags(8)
                 _tags(1) = StringTable.ReadString(1044695)
@@ -665,7 +665,7 @@ Namespace Reporting
                 _tags(5) = ListSamples.FormatNumberValue(.ClusterTwo.EDiff.LowBound, .Subject)
                 _tags(6) = ListSamples.FormatNumberValue(.ClusterTwo.EDiff.UpBound, .Subject)
                 _tags(7) = .ClusterTwo.EDiff.Decision1
-                Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), _selectedIndex, _tags(4), _selectedIndex, _tags(5), _selectedIndex, _tags(6), _selectedIndex, _tags(7), _selectedIndex, _header, "", 0)
+                Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), ValuePrecision, _tags(4), ValuePrecision, _tags(5), ValuePrecision, _tags(6), ValuePrecision, _tags(7), ValuePrecision, _header, "", 0)
 
                 Call AutoReportModule.AddFooterText(StringTable.ReadString(17883), 0, _header, 0)
                 Call AutoReportModule.AddFooterText(StringTable.ReadString(1047319), 0, _header, 0)
@@ -738,10 +738,10 @@ Namespace Reporting
                                 ' own. The numbers follow on the next row with an empty first
                                 ' cell.
                                 If Len(_tags(1)) <= _sectionItems(0).TailLevel Then
-                                    Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), _selectedIndex, _tags(4), _selectedIndex, _tags(5), _selectedIndex, _tags(6), _selectedIndex, _tags(7), _selectedIndex, _tags(8), _selectedIndex, _tags(9), _selectedIndex, _tags(10), _selectedIndex, _tags(11), _selectedIndex, _header, "", 0)
+                                    Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), ValuePrecision, _tags(4), ValuePrecision, _tags(5), ValuePrecision, _tags(6), ValuePrecision, _tags(7), ValuePrecision, _tags(8), ValuePrecision, _tags(9), ValuePrecision, _tags(10), ValuePrecision, _tags(11), ValuePrecision, _header, "", 0)
                                 Else
                                     Call AutoReportModule.WriteCell(_tags(1), 0, _header, 2, False, False, "", StringTable.ReadString(50523), 0)
-                                    Call AutoReportModule.AppendValues("", 0, _tags(2), 0, _tags(3), _selectedIndex, _tags(4), _selectedIndex, _tags(5), _selectedIndex, _tags(6), _selectedIndex, _tags(7), _selectedIndex, _tags(8), _selectedIndex, _tags(9), _selectedIndex, _tags(10), _selectedIndex, _tags(11), _selectedIndex, _header, "", 0)
+                                    Call AutoReportModule.AppendValues("", 0, _tags(2), 0, _tags(3), ValuePrecision, _tags(4), ValuePrecision, _tags(5), ValuePrecision, _tags(6), ValuePrecision, _tags(7), ValuePrecision, _tags(8), ValuePrecision, _tags(9), ValuePrecision, _tags(10), ValuePrecision, _tags(11), ValuePrecision, _header, "", 0)
                                 End If
                             End If
                         Next
@@ -800,10 +800,10 @@ Namespace Reporting
                                 _tags(11) = ClusterProportionTests.FormatRatio(.Tensor(_bottomMargin, 0, 0), _sectionItems(0).Rulers(0).Tensor(1, 0, 0) + _sectionItems(0).Rulers(0).Tensor(2, 0, 0), _sectionItems(0).Subject)
 
                                 If Len(_tags(1)) <= _sectionItems(0).TailLevel Then
-                                    Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), _selectedIndex, _tags(4), _selectedIndex, _tags(5), _selectedIndex, _tags(6), _selectedIndex, _tags(7), _selectedIndex, _tags(8), _selectedIndex, _tags(9), _selectedIndex, _tags(10), _selectedIndex, _tags(11), _selectedIndex, _header, "", 0)
+                                    Call AutoReportModule.AppendValues(_tags(1), 0, _tags(2), 0, _tags(3), ValuePrecision, _tags(4), ValuePrecision, _tags(5), ValuePrecision, _tags(6), ValuePrecision, _tags(7), ValuePrecision, _tags(8), ValuePrecision, _tags(9), ValuePrecision, _tags(10), ValuePrecision, _tags(11), ValuePrecision, _header, "", 0)
                                 Else
                                     Call AutoReportModule.WriteCell(_tags(1), 0, _header, 2, False, False, "", StringTable.ReadString(50523), 0)
-                                    Call AutoReportModule.AppendValues("", 0, _tags(2), 0, _tags(3), _selectedIndex, _tags(4), _selectedIndex, _tags(5), _selectedIndex, _tags(6), _selectedIndex, _tags(7), _selectedIndex, _tags(8), _selectedIndex, _tags(9), _selectedIndex, _tags(10), _selectedIndex, _tags(11), _selectedIndex, _header, "", 0)
+                                    Call AutoReportModule.AppendValues("", 0, _tags(2), 0, _tags(3), ValuePrecision, _tags(4), ValuePrecision, _tags(5), ValuePrecision, _tags(6), ValuePrecision, _tags(7), ValuePrecision, _tags(8), ValuePrecision, _tags(9), ValuePrecision, _tags(10), ValuePrecision, _tags(11), ValuePrecision, _header, "", 0)
                                 End If
                             End If
                         Next

@@ -21,7 +21,7 @@ Partial Friend NotInheritable Class ClusterReportBuilder
     Dim _title As String
     Dim _orientation As Integer
     Dim _zoomLevel As Integer
-    Dim _selectedIndex As Integer
+    Dim ValuePrecision As Integer
     Dim _sectionItems As AnalysisModels.ReportData()
     Dim _header As Reporting2.HeType
     ''' <summary>

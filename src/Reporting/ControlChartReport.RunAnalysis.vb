@@ -33,10 +33,10 @@ Partial Friend NotInheritable Class ControlChartReport
 		' A non-empty sheet name here ends the run with a fatal message before any column is read.
 		If _sheetName <> "" Then GoTo SkipColumns
 
-		_nameRight = ListSamples.BuildPatternForLevel(_panelObjects(169).V(0), _resultCode)
-		_nameLeft = ListSamples.BuildPatternForLevel(_panelObjects(171).V(0), _resultCode)
-		_unitText = ListSamples.BuildPatternForLevel(_panelObjects(172).V(0), _resultCode)
-		_suffixText = ListSamples.BuildPatternForLevel(_panelObjects(170).V(0), _resultCode)
+		_nameRight = ListSamples.BuildPatternForLevel(_panelObjects(169).V(0), ValuePrecision)
+		_nameLeft = ListSamples.BuildPatternForLevel(_panelObjects(171).V(0), ValuePrecision)
+		_unitText = ListSamples.BuildPatternForLevel(_panelObjects(172).V(0), ValuePrecision)
+		_suffixText = ListSamples.BuildPatternForLevel(_panelObjects(170).V(0), ValuePrecision)
 
 		Call MultiGroupAnalysis.LoadBootstrapParamsPercent(1, _chartArray(0), _panelObjects)
 
@@ -92,11 +92,11 @@ Partial Friend NotInheritable Class ControlChartReport
 			_hypothesisProbability = 0.5
 		End If
 
-		_resultCode = 2
-		If _resultCode = 1 Then
-			_resultCode = 0
+		ValuePrecision = 2
+		If ValuePrecision = 1 Then
+			ValuePrecision = 0
 		Else
-			_resultCode = 2
+			ValuePrecision = 2
 		End If
 
 		_alphaLevel = SpecialFunctions.ToDouble2(_panelObjects(89).V(0))

@@ -32,7 +32,7 @@ Partial Friend NotInheritable Class ControlChartReport
     Private _currentIndex As Integer, _endIndex As Integer, _headerText As String
     Private _legendText As String, _sectionText As String, _captionText As String
     Private _windowSize As Integer, _offsetValue As Integer, _axisLabel As String
-    Private _alphaLevel As Double, _resultCode As Integer, _hypothesisProbability As Double, _criticalValue As Double
+    Private _alphaLevel As Double, ValuePrecision As Integer, _hypothesisProbability As Double, _criticalValue As Double
     Private _precision As Integer, _rowOffset As Integer, _columnOffset As Integer, _drawPlotFlag As Integer
     Private _reportFlag As Integer, _printFlag As Integer, _exportFlag As Integer, _hasSecondWmf As Integer
     Private _hasFirstWmf As Integer, _flagC As Integer, _sectionCount As Integer, _itemCount As Integer

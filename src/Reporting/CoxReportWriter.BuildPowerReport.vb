@@ -165,7 +165,7 @@ Partial Friend NotInheritable Class CoxReportWriter
                 _rowValues(7) = ""
                 _rowValues(8) = ""
             End If
-            Call AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), _cellPadding, _rowValues(3), _cellPadding, _rowValues(4), _cellPadding, _rowValues(5), _cellPadding, _rowValues(6), _cellPadding, _rowValues(7), _cellPadding, _rowValues(8), _cellPadding, _heResult, "", 0)
+            Call AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, _rowValues(8), ValuePrecision, _heResult, "", 0)
 
             ' Columns 3 to 5 keep the hazard ratio and limits from the first row, because both
             ' bounds are tested against the same estimate.
@@ -183,7 +183,7 @@ Partial Friend NotInheritable Class CoxReportWriter
                 _rowValues(7) = ""
                 _rowValues(8) = ""
             End If
-            Call AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), _cellPadding, _rowValues(3), _cellPadding, _rowValues(4), _cellPadding, _rowValues(5), _cellPadding, _rowValues(6), _cellPadding, _rowValues(7), _cellPadding, _rowValues(8), _cellPadding, _heResult, "", 0)
+            Call AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, _rowValues(8), ValuePrecision, _heResult, "", 0)
 
             _rowValues(1) = StringTable.ReadString(993689)
             _rowValues(2) = Format(_significance, "") & StringTable.ReadString(993531) & Format(_epsilon, "")
@@ -199,7 +199,7 @@ Partial Friend NotInheritable Class CoxReportWriter
                 _rowValues(7) = ""
                 _rowValues(8) = ""
             End If
-            Call AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), _cellPadding, _rowValues(3), _cellPadding, _rowValues(4), _cellPadding, _rowValues(5), _cellPadding, _rowValues(6), _cellPadding, _rowValues(7), _cellPadding, _rowValues(8), _cellPadding, _heResult, "", 0)
+            Call AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, _rowValues(8), ValuePrecision, _heResult, "", 0)
         Else
             Call AutoReportModule.SetTabs(Rpt, 7, 0.5, 2.2, 3.2, 4.2, 5, 5.8, 6, 0, 1, 1, 1, 1, 1, 0)
             Call AutoReportModule.ApplyRulerJustifications(Rpt, _heResult)
@@ -263,7 +263,7 @@ Partial Friend NotInheritable Class CoxReportWriter
                 _rowValues(6) = ListSamples.FormatNumberValue(_defaultOffset, _formats(5))
                 If _defaultOffset < _parameters.Alpha Then _rowValues(7) = StringTable.ReadString(202321) Else _rowValues(7) = StringTable.ReadString(202328)
             End If
-            Call AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), _cellPadding, _rowValues(3), _cellPadding, _rowValues(4), _cellPadding, _rowValues(5), _cellPadding, _rowValues(6), _cellPadding, _rowValues(7), _cellPadding, _heResult, "", 0)
+            Call AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, _heResult, "", 0)
 
         End If
 

@@ -56,9 +56,9 @@ Partial Friend NotInheritable Class CoxReportWriter
             ' line under an empty first cell.
             If Len(_rowValues(1)) > _parameters.Bandwidth Then
                 AutoReportModule.WriteCell(_rowValues(1), 0, _heResult, 2, False, False, "", StringTable.ReadString(50523), 0)
-                AutoReportModule.AppendValues("", 0, _rowValues(2), 0, _rowValues(3), _cellPadding, _rowValues(4), _cellPadding, _rowValues(5), _cellPadding, _rowValues(6), _cellPadding, _heResult, "", 0)
+                AutoReportModule.AppendValues("", 0, _rowValues(2), 0, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _heResult, "", 0)
             Else
-                AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), _cellPadding, _rowValues(3), _cellPadding, _rowValues(4), _cellPadding, _rowValues(5), _cellPadding, _rowValues(6), _cellPadding, _heResult, "", 0)
+                AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _heResult, "", 0)
             End If
         Next _termIndex
         ' The row buffer is reused to hold the footnote text.

@@ -62,9 +62,9 @@ Partial Friend NotInheritable Class CoxReportWriter
             ' A long label goes on its own line, and the values follow with an empty label cell.
             If Len(_rowValues(1)) > _parameters.Bandwidth Then
                 Call AutoReportModule.WriteCell(_rowValues(1), 0, _heResult, 2, False, False, "", StringTable.ReadString(50523), 0)
-                Call AutoReportModule.AppendValues("", 0, _rowValues(2), _cellPadding, _rowValues(3), _cellPadding, _rowValues(4), _cellPadding, _rowValues(5), _cellPadding, _rowValues(6), _cellPadding, _rowValues(7), _cellPadding, _rowValues(8), _cellPadding, _heResult, "", 0)
+                Call AutoReportModule.AppendValues("", 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, _rowValues(8), ValuePrecision, _heResult, "", 0)
             Else
-                Call AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), _cellPadding, _rowValues(3), _cellPadding, _rowValues(4), _cellPadding, _rowValues(5), _cellPadding, _rowValues(6), _cellPadding, _rowValues(7), _cellPadding, _rowValues(8), _cellPadding, _heResult, "", 0)
+                Call AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, _rowValues(8), ValuePrecision, _heResult, "", 0)
             End If
         Next _activeIndex
         Call AutoReportModule.ApplyKeepTogetherLayout(_heResult, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, _Precision.Double, 1, 1.0# / 4, 0.5, 1, 0.5, 0.5, 0.5, 0.5, 1.0# / 4, 1.0# / 4, 1.0# / 4, 0.5, 0.5)

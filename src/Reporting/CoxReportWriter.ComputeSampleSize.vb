@@ -140,14 +140,14 @@ Partial Friend NotInheritable Class CoxReportWriter
                 _parameters.StrataCount = 0
         End Select
 
-        _cellPadding = _panelObjects(15).V(0)
+        ValuePrecision = _panelObjects(15).V(0)
 
         ' A panel value of 1 gives padding 0. Every other value gives 2, and padding 2 also
         ' selects the zero-setting format in the loop below.
-        If _cellPadding = 1 Then
-            _cellPadding = 0
+        If ValuePrecision = 1 Then
+            ValuePrecision = 0
         Else
-            _cellPadding = 2
+            ValuePrecision = 2
         End If
 
         _strataCount = 13
@@ -161,7 +161,7 @@ Partial Friend NotInheritable Class CoxReportWriter
                 _maxLevel = _panelObjects(_symbolIndex).V(0)
                 Select Case _maxLevel
                     Case 0
-                        If _cellPadding = 2 Then
+                        If ValuePrecision = 2 Then
                             _formats(_activeIndex) = StringTable.ReadString(181898)
                         Else
                             _formats(_activeIndex) = StringTable.ReadString(978404)

@@ -104,10 +104,10 @@ Partial Friend NotInheritable Class CoxReportWriter
                     AutoReportModule.WriteCell(_rowValues(1), 0, _heResult, 2, False, False, "", StringTable.ReadString(50523), 0)
                     ' The empty first cell keeps the values aligned under their column headers
                     ' after the label has taken its own line.
-                    AutoReportModule.AppendValues("", 0, _rowValues(2), _cellPadding, _rowValues(3), _cellPadding, _rowValues(4), _cellPadding, _rowValues(5), _cellPadding, _rowValues(6), _cellPadding, _rowValues(7), _cellPadding, _heResult, "", 0)
+                    AutoReportModule.AppendValues("", 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, _heResult, "", 0)
                 Else
                     'Name is OK.  Print values beside it on same line
-                    AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), _cellPadding, _rowValues(3), _cellPadding, _rowValues(4), _cellPadding, _rowValues(5), _cellPadding, _rowValues(6), _cellPadding, _rowValues(7), _cellPadding, _heResult, "", 0)
+                    AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, _heResult, "", 0)
                 End If
             Next _activeIndex
 

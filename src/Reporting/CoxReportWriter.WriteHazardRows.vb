@@ -66,7 +66,7 @@ Namespace Reporting
                         AutoReportModule.Invoke(_columnValues(1), 0, _columnValues(2), 0, _columnValues(3), 0, _columnValues(4), 0, _columnValues(5), 0, _columnValues(6), 0, _columnValues(7), 0, _columnValues(8), 0, _heResult)
                     End If
 
-                    AutoReportModule.AppendValues(_rowValues(1), _cellPadding, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), _cellPadding, _rowValues(5), _cellPadding, _rowValues(6), _cellPadding, _rowValues(7), _cellPadding, _rowValues(8), _cellPadding, _heResult, "", 0)
+                    AutoReportModule.AppendValues(_rowValues(1), ValuePrecision, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, _rowValues(8), ValuePrecision, _heResult, "", 0)
                     _printedCount += 1
                 End With
             Next
@@ -129,7 +129,7 @@ Namespace Reporting
                     _confidenceLevel = Exp(-_confidenceLevel)
                     _rowValues(7) = ListSamples.FormatNumberValue(_confidenceLevel, _formats(7))
 
-                    AutoReportModule.AppendValues(_rowValues(1), _cellPadding, _rowValues(2), _cellPadding, _rowValues(3), _cellPadding, _rowValues(4), _cellPadding, _rowValues(5), _cellPadding, _rowValues(6), _cellPadding, _rowValues(7), _cellPadding, _heResult, "", 0)
+                    AutoReportModule.AppendValues(_rowValues(1), ValuePrecision, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, _heResult, "", 0)
                 End With
             Next
 

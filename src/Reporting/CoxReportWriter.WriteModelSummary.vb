@@ -63,7 +63,7 @@ Namespace Reporting
 
                         ' Cells go out in the order 1, 2, 3, 5, 4, so the complement comes before
                         ' alpha.
-                        AutoReportModule.AppendValues(_rowValues(1), _cellPadding, _rowValues(2), _cellPadding, _rowValues(3), _cellPadding, _rowValues(5), _cellPadding, _rowValues(4), _cellPadding, _heResult, "", 0)
+                        AutoReportModule.AppendValues(_rowValues(1), ValuePrecision, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(4), ValuePrecision, _heResult, "", 0)
 
                         _dimension = .Row1
                     End If

@@ -88,9 +88,9 @@ Partial Friend NotInheritable Class CoxReportWriter
                     End If
                     ' When a pass has fewer than three predictors, the slots it does not fill stay
                     ' Nothing from the ReDim.
-                    AutoReportModule.AppendValues(_rowValues(1), _cellPadding, _rowValues(2), 0, _rowValues(3), 0, _
-                      _rowValues(4), _cellPadding, _rowValues(5), _cellPadding, _rowValues(6), _cellPadding, _
-                      _rowValues(7), _cellPadding, _rowValues(8), _cellPadding, _heResult, "", 0)
+                    AutoReportModule.AppendValues(_rowValues(1), ValuePrecision, _rowValues(2), 0, _rowValues(3), 0, _
+                      _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _
+                      _rowValues(7), ValuePrecision, _rowValues(8), ValuePrecision, _heResult, "", 0)
                     _printedCount = _printedCount + 1
                 End If
             End With

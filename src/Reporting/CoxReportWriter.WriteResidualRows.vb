@@ -207,7 +207,7 @@ Partial Friend NotInheritable Class CoxReportWriter
                 AutoReportModule.Invoke(StringTable.ReadString(525881), 0, _parameters.Caption, 0, StringTable.ReadString(58383), 0, "", 0, StringTable.ReadString(58383), 0, "", 0, _heResult)
             End If
 
-            AutoReportModule.AppendValues(_rowValues(1), _cellPadding, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), _cellPadding, _rowValues(5), _cellPadding, _rowValues(6), _cellPadding, _heResult, "", 0)
+            AutoReportModule.AppendValues(_rowValues(1), ValuePrecision, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _heResult, "", 0)
 
             _printedCount = _printedCount + 1
 

@@ -26,7 +26,7 @@ Partial Friend NotInheritable Class CoxReportWriter
 	Private _title As String
 	Private _factors() As Factors.FactorType
 	Private _interactions() As Factors.FactorType
-	Private _cellPadding As Integer
+	Private ValuePrecision As Integer
 	Private _maxLevel As Integer
 	Private _formats() As String
 	Private _pageIndex As Integer

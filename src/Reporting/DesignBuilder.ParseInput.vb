@@ -63,13 +63,13 @@ Partial Friend NotInheritable Class DesignBuilder
         _firstCase = 1
         _intValue93 = _intValue22
 
-        SpacerCode = _panelObjects(27).V(0)
+        ValuePrecision = _panelObjects(27).V(0)
         ' A panel value of 1 gives a spacer of 0; every other value gives 2. This spacer goes
         ' between each report column.
-        If SpacerCode = 1 Then
-            SpacerCode = 0
+        If ValuePrecision = 1 Then
+            ValuePrecision = 0
         Else
-            SpacerCode = 2
+            ValuePrecision = 2
         End If
 
         MinimumLimit = SpecialFunctions.ToDouble2(_panelObjects(26).V(0))
@@ -258,11 +258,11 @@ Partial Friend NotInheritable Class DesignBuilder
             End If
 
             Call AutoReportModule.AppendValues(Row(1), 0, Row(2), _
-                                               SpacerCode, _
+                                               ValuePrecision, _
                                                Row(3), _
-                                               SpacerCode, Row(4), _
-                                               SpacerCode, Row(5), SpacerCode, _
-                                               Row(6), SpacerCode, _
+                                               ValuePrecision, Row(4), _
+                                               ValuePrecision, Row(5), ValuePrecision, _
+                                               Row(6), ValuePrecision, _
                                                Style, "", 0)
         Next
 

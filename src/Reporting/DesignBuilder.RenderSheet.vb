@@ -145,7 +145,7 @@ Partial NotInheritable Class DesignBuilder
                   End If
                End If
             End If
-            AutoReportModule.AppendValues(Row(1), 0, Row(2), 0, Row(3), SpacerCode, Row(4), SpacerCode, Row(5), SpacerCode, Row(6), SpacerCode, Row(7), SpacerCode, Style, "", 0)
+            AutoReportModule.AppendValues(Row(1), 0, Row(2), 0, Row(3), ValuePrecision, Row(4), ValuePrecision, Row(5), ValuePrecision, Row(6), ValuePrecision, Row(7), ValuePrecision, Style, "", 0)
          End If
       Next
       Row = New Object(4) {}
@@ -156,14 +156,14 @@ Partial NotInheritable Class DesignBuilder
       If Config.Width > 0 Then
          Row(4) = LoadFactor
       End If
-      AutoReportModule.AppendValues(Row(1), 0, Row(2), 0, Row(3), SpacerCode, Row(4), SpacerCode, Style, "", 0)
+      AutoReportModule.AppendValues(Row(1), 0, Row(2), 0, Row(3), ValuePrecision, Row(4), ValuePrecision, Style, "", 0)
       Row = New Object(3) {}
       Row(1) = _messages(32)
       Row(2) = Config.Height - 1
       MatrixPrintHelpers.MapTriangularIndex(MatrixSize + Offset, MatrixSize + Offset, RowIndex2, ColumnIndex2)
       Row(3) = Distances(RowIndex2, ColumnIndex2)
-      AutoReportModule.AppendValues(Row(1), 0, Row(2), SpacerCode, Row(3), SpacerCode, Style, "", 0)
-      AutoReportModule.AppendValues(_messages(43), 0, CStr(Config.Height), SpacerCode, Style, "", 0)
+      AutoReportModule.AppendValues(Row(1), 0, Row(2), ValuePrecision, Row(3), ValuePrecision, Style, "", 0)
+      AutoReportModule.AppendValues(_messages(43), 0, CStr(Config.Height), ValuePrecision, Style, "", 0)
       AutoReportModule.AddFooterText(_messages(42) & StringTable.ReadString(50523) & Suffix, 0, Style, 0)
       AutoReportModule.ApplyKeepTogetherLayout(Style, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
    End Sub

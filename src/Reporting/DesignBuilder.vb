@@ -63,7 +63,7 @@ Partial Friend NotInheritable Class DesignBuilder
     Private PivotValue As Double
     Private PivotColumn As Integer
     Private PivotRow As Integer
-    Private SpacerCode As Integer
+    Private ValuePrecision As Integer
     Private MinimumLimit, ComplementRatio As Double
     Private _intValue51 As Integer
     Private LocalLoad, _numerator, _realValue20 As Double

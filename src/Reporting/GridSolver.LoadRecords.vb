@@ -82,15 +82,15 @@ Partial Friend NotInheritable Class GridSolver
         IntArray14(1) = CInt(_panelObjects(132).V(0))
         IntArray14(2) = CInt(_panelObjects(133).V(0))
 
-        Int90 = CInt(_panelObjects(74).V(0))
-        If Int90 = 1 Then
-            Int90 = 0
+        ValuePrecision = CInt(_panelObjects(74).V(0))
+        If ValuePrecision = 1 Then
+            ValuePrecision = 0
         Else
-            Int90 = 2
+            ValuePrecision = 2
         End If
 
-        String27 = ListSamples.BuildZeroPattern(_panelObjects(135).V(0), Int90)
-        String26 = ListSamples.BuildZeroPattern(_panelObjects(136).V(0), Int90)
+        String27 = ListSamples.BuildZeroPattern(_panelObjects(135).V(0), ValuePrecision)
+        String26 = ListSamples.BuildZeroPattern(_panelObjects(136).V(0), ValuePrecision)
 
         Int89 = NextCode(CInt(SpecialFunctions.ToDouble2(_panelObjects(122).V(0))))
         Int88 = NextCode(CInt(SpecialFunctions.ToDouble2(_panelObjects(123).V(0))))

@@ -113,21 +113,21 @@ Namespace Reporting
                     ' the header and ahead of every term row.
                     If Int3 = -1 Then
                         If Int105 <> 0 Then
-                            If Int90 = 2 Then
-                                ' When Int90 = 2, CSng formats values at single precision, giving
+                            If ValuePrecision = 2 Then
+                                ' When ValuePrecision = 2, CSng formats values at single precision, giving
                                 ' fewer digits in the equation than the table uses.
                                 String1 = CStr(CSng(_weights(0)))
                             Else
                                 String1 = CStr(_weights(0))
                             End If
                         End If
-                        ComputeAndLogAlternate(_messages(12), _weights(0), DoubleArray10(0), -1, -1, Double66, String26, HeType1, Int90)
+                        ComputeAndLogAlternate(_messages(12), _weights(0), DoubleArray10(0), -1, -1, Double66, String26, HeType1, ValuePrecision)
                         Int3 = 0
                     End If
                     ParseLine()
                     If Int105 <> 0 Then
                         If Len(String1) = 0 Then
-                            If Int90 = 2 Then
+                            If ValuePrecision = 2 Then
                                 String1 = CStr(CSng(_weights(Int102))) & StringTable.ReadString(195739) & String4
                             Else
                                 String1 = CStr(_weights(Int102)) & StringTable.ReadString(195739) & String4
@@ -138,7 +138,7 @@ Namespace Reporting
                             If _weights(Int102) >= 0 Then
                                 String1 &= StringTable.ReadString(393449)
                             End If
-                            If Int90 = 2 Then
+                            If ValuePrecision = 2 Then
                                 String1 = String1 & CStr(CSng(_weights(Int102))) & StringTable.ReadString(195739) & String4
                             Else
                                 String1 = String1 & CStr(_weights(Int102)) & StringTable.ReadString(195739) & String4
@@ -149,9 +149,9 @@ Namespace Reporting
                     ' With Int4 = 1 the row uses the Double60/Double61 pair, otherwise
                     ' Double53/Double55.
                     If Int4 = 1 Then
-                        ComputeAndLogAlternate(String5, _weights(Int102), DoubleArray10(Int102), Double60, Double61, Double66, String26, HeType1, Int90)
+                        ComputeAndLogAlternate(String5, _weights(Int102), DoubleArray10(Int102), Double60, Double61, Double66, String26, HeType1, ValuePrecision)
                     Else
-                        ComputeAndLogAlternate(String5, _weights(Int102), DoubleArray10(Int102), Double53, Double55, Double66, String26, HeType1, Int90)
+                        ComputeAndLogAlternate(String5, _weights(Int102), DoubleArray10(Int102), Double53, Double55, Double66, String26, HeType1, ValuePrecision)
                     End If
                 End If
             Next Int102

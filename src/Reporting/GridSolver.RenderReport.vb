@@ -15,9 +15,9 @@ Namespace Reporting
             ' uses the same rule.
             If _extraCount > 0 Then
                 If Int5 = 1 Then
-                    ComputeAndLogResult(_messages(8), Double48, CountHeadTerms, Double60, Double61, Double66, HeType1, Int90)
+                    ComputeAndLogResult(_messages(8), Double48, CountHeadTerms, Double60, Double61, Double66, HeType1, ValuePrecision)
                 Else
-                    ComputeAndLogResult(_messages(8), Double48, CountHeadTerms, Double53, Double55, Double66, HeType1, Int90)
+                    ComputeAndLogResult(_messages(8), Double48, CountHeadTerms, Double53, Double55, Double66, HeType1, ValuePrecision)
                 End If
             End If
 
@@ -27,20 +27,20 @@ Namespace Reporting
             ' 1 after the loop.
             For Int102 = 1 To Capacity
                 If Int5 = 1 Then
-                    ComputeAndLogResult(StringArray11(IntArray11(Int102)), DoubleArray23(Int102), DoubleArray24(Int102), Double60, Double61, Double66, HeType1, Int90)
+                    ComputeAndLogResult(StringArray11(IntArray11(Int102)), DoubleArray23(Int102), DoubleArray24(Int102), Double60, Double61, Double66, HeType1, ValuePrecision)
                 Else
-                    ComputeAndLogResult(StringArray11(IntArray11(Int102)), DoubleArray23(Int102), DoubleArray24(Int102), Double53, Double55, Double66, HeType1, Int90)
+                    ComputeAndLogResult(StringArray11(IntArray11(Int102)), DoubleArray23(Int102), DoubleArray24(Int102), Double53, Double55, Double66, HeType1, ValuePrecision)
                 End If
             Next
 
-            ComputeAndLogResult(_messages(61), Double64, Double61, -1, -1, Double66, HeType1, Int90)
+            ComputeAndLogResult(_messages(61), Double64, Double61, -1, -1, Double66, HeType1, ValuePrecision)
             ' These two rows appear only when Double55 is positive. That matches the guard that
             ' drops mode 2 when Double55 is zero.
             If Double55 > 0 Then
 
-                ComputeAndLogResult((StringTable.ReadString(50523) & _messages(62)), Double56, Double54, Double53, Double55, Double66, HeType1, Int90)
+                ComputeAndLogResult((StringTable.ReadString(50523) & _messages(62)), Double56, Double54, Double53, Double55, Double66, HeType1, ValuePrecision)
 
-                ComputeAndLogResult((StringTable.ReadString(50523) & _messages(63)), Double57, Double55, -2, -1, Double66, HeType1, Int90)
+                ComputeAndLogResult((StringTable.ReadString(50523) & _messages(63)), Double57, Double55, -2, -1, Double66, HeType1, ValuePrecision)
 
             End If
             If String6 <> "" Then
@@ -75,7 +75,7 @@ Namespace Reporting
             WriteHeaderLines()
 
             If Int2 = 1 Then
-                ComputeAndLogResult(_messages(51), Double58, Double62, Double60, Double61, Double66, HeType1, Int90)
+                ComputeAndLogResult(_messages(51), Double58, Double62, Double60, Double61, Double66, HeType1, ValuePrecision)
                 ' WriteSectionData reads Double1 and Double2, so they must be set before it is
                 ' called. Mode 1 sets them from Double60/Double61 and mode 2 from
                 ' Double53/Double55. These are the same pairs BuildFirstPass chooses between.
@@ -83,7 +83,7 @@ Namespace Reporting
                 Double1 = Double60
                 WriteSectionData()
             Else
-                ComputeAndLogResult(_messages(51), Double58, Double62, Double53, Double55, Double66, HeType1, Int90)
+                ComputeAndLogResult(_messages(51), Double58, Double62, Double53, Double55, Double66, HeType1, ValuePrecision)
                 Double2 = Double55
                 Double1 = Double53
                 WriteSectionData()
@@ -91,9 +91,9 @@ Namespace Reporting
 
             If Double55 > 0 Then
 
-                ComputeAndLogResult((StringTable.ReadString(50523) & _messages(62)), Double56, Double54, Double53, Double55, Double66, HeType1, Int90)
+                ComputeAndLogResult((StringTable.ReadString(50523) & _messages(62)), Double56, Double54, Double53, Double55, Double66, HeType1, ValuePrecision)
 
-                ComputeAndLogResult((StringTable.ReadString(50523) & _messages(63)), Double57, Double55, -2, -1, Double66, HeType1, Int90)
+                ComputeAndLogResult((StringTable.ReadString(50523) & _messages(63)), Double57, Double55, -2, -1, Double66, HeType1, ValuePrecision)
 
             End If
             If String6 <> "" Then
@@ -105,18 +105,18 @@ Namespace Reporting
 
         Private Sub WriteSectionData()
             If _extraCount > 0 Then
-                ComputeAndLogResult((StringTable.ReadString(50523) & _messages(8)), Double48, CountHeadTerms, Double1, Double2, Double66, HeType1, Int90)
+                ComputeAndLogResult((StringTable.ReadString(50523) & _messages(8)), Double48, CountHeadTerms, Double1, Double2, Double66, HeType1, ValuePrecision)
             End If
-            ComputeAndLogResult((StringTable.ReadString(50523) & _messages(52)), Double47, CountSingleStep, Double1, Double2, Double66, HeType1, Int90)
-            ComputeAndLogResult((StringTable.ReadString(50523) & _messages(53)), Double46, CountDoubleStep, Double1, Double2, Double66, HeType1, Int90)
-            ComputeAndLogResult((StringTable.ReadString(50523) & _messages(60)), Double45, CountOtherSteps, Double1, Double2, Double66, HeType1, Int90)
-            ComputeAndLogResult((StringTable.ReadString(50523) & _messages(54)), Double44, CountEleven, Double1, Double2, Double66, HeType1, Int90)
-            ComputeAndLogResult((StringTable.ReadString(50523) & _messages(55)), Double43, CountTwelve, Double1, Double2, Double66, HeType1, Int90)
-            ComputeAndLogResult((StringTable.ReadString(50523) & _messages(57)), Double40, CountTwentyTwo, Double1, Double2, Double66, HeType1, Int90)
-            ComputeAndLogResult((StringTable.ReadString(50523) & _messages(56)), Double42, CountThirteen, Double1, Double2, Double66, HeType1, Int90)
-            ComputeAndLogResult((StringTable.ReadString(50523) & _messages(58)), Double41, CountOtherMixed, Double1, Double2, Double66, HeType1, Int90)
-            ComputeAndLogResult((StringTable.ReadString(50523) & _messages(59)), Double39, CountThirtyThree, Double1, Double2, Double66, HeType1, Int90)
-            ComputeAndLogResult(_messages(61), Double64, Double61, -1, -1, Double66, HeType1, Int90)
+            ComputeAndLogResult((StringTable.ReadString(50523) & _messages(52)), Double47, CountSingleStep, Double1, Double2, Double66, HeType1, ValuePrecision)
+            ComputeAndLogResult((StringTable.ReadString(50523) & _messages(53)), Double46, CountDoubleStep, Double1, Double2, Double66, HeType1, ValuePrecision)
+            ComputeAndLogResult((StringTable.ReadString(50523) & _messages(60)), Double45, CountOtherSteps, Double1, Double2, Double66, HeType1, ValuePrecision)
+            ComputeAndLogResult((StringTable.ReadString(50523) & _messages(54)), Double44, CountEleven, Double1, Double2, Double66, HeType1, ValuePrecision)
+            ComputeAndLogResult((StringTable.ReadString(50523) & _messages(55)), Double43, CountTwelve, Double1, Double2, Double66, HeType1, ValuePrecision)
+            ComputeAndLogResult((StringTable.ReadString(50523) & _messages(57)), Double40, CountTwentyTwo, Double1, Double2, Double66, HeType1, ValuePrecision)
+            ComputeAndLogResult((StringTable.ReadString(50523) & _messages(56)), Double42, CountThirteen, Double1, Double2, Double66, HeType1, ValuePrecision)
+            ComputeAndLogResult((StringTable.ReadString(50523) & _messages(58)), Double41, CountOtherMixed, Double1, Double2, Double66, HeType1, ValuePrecision)
+            ComputeAndLogResult((StringTable.ReadString(50523) & _messages(59)), Double39, CountThirtyThree, Double1, Double2, Double66, HeType1, ValuePrecision)
+            ComputeAndLogResult(_messages(61), Double64, Double61, -1, -1, Double66, HeType1, ValuePrecision)
         End Sub
 
         Private Sub ApplyTitleBlock()

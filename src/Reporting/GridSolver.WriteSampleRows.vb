@@ -200,7 +200,7 @@ Namespace Reporting
                 If DoubleArray9(Int75) <> -1.7E+308 Then
                     ObjectArray3(4) = ListSamples.FormatNumberValue(DoubleArray9(Int75), String27)
                 End If
-                AutoReportModule.AppendValues(ObjectArray3(1), 0, ObjectArray3(2), Int90, ObjectArray3(3), Int90, ObjectArray3(4), Int90, HeType1, "", 0)
+                AutoReportModule.AppendValues(ObjectArray3(1), 0, ObjectArray3(2), ValuePrecision, ObjectArray3(3), ValuePrecision, ObjectArray3(4), ValuePrecision, HeType1, "", 0)
             Next Int75
             ' The layout runs once after all rows. When Int66 is 0 it still runs, though no
             ' headers or rows were written.

@@ -220,7 +220,7 @@ Partial Friend NotInheritable Class GridSolver
     Private Int87 As Integer
     Private Int88 As Integer
     Private Int89 As Integer
-    Private Int90 As Integer
+    Private ValuePrecision As Integer
 
     Private Int91 As Integer
     Private Int92 As Integer
