@@ -48,11 +48,11 @@ Partial Friend NotInheritable Class AreaCalculator
         AutoReportModule.AppendValues(StringTable.ReadString(950651), 0, Query, 0, StringTable.ReadString(1201776), 0, PrimaryCell.LikelihoodCounts.XMissing, 0, ElementKind, "", 0)
         AutoReportModule.AppendValues(StringTable.ReadString(1201809), 0, PrimaryCell.Version, 0, StringTable.ReadString(1201854), 0, PrimaryCell.LikelihoodCounts.FMissing, 0, ElementKind, "", 0)
         AutoReportModule.AppendValues(StringTable.ReadString(1201895), 0, PrimaryCell.Retries, 0, StringTable.ReadString(1161478), 0, PrimaryCell.LikelihoodCounts.YMissing, 0, ElementKind, "", 0)
-        AutoReportModule.AppendValues(StringTable.ReadString(989675), 0, ListSamples.FormatNumberValue(PrimaryCell.LowerBound, LabelText), FactorCount, StringTable.ReadString(1201948), 0, PrimaryCell.Seconds, 0, ElementKind, "", 0)
-        AutoReportModule.AppendValues(StringTable.ReadString(990383), 0, ListSamples.FormatNumberValue(PrimaryCell.Scale, UnitName), FactorCount, StringTable.ReadString(978941), 0, PrimaryCell.Offsets(0), 0, ElementKind, "", 0)
-        AutoReportModule.AppendValues(StringTable.ReadString(1196387), 0, PrimaryCell.LogLikelihood, FactorCount, StringTable.ReadString(1201987), 0, PrimaryCell.Flags, 0, ElementKind, "", 0)
-        AutoReportModule.AppendValues(StringTable.ReadString(1196350), 0, PrimaryCell.Statistic, FactorCount, StringTable.ReadString(1140116), 0, PrimaryCell.Trials, 0, ElementKind, "", 0)
-        AutoReportModule.AppendValues(StringTable.ReadString(1202030), 0, _subModel.NumBs, FactorCount, StringTable.ReadString(923592), 0, PrimaryCell.Title, 0, ElementKind, "", 0)
+        AutoReportModule.AppendValues(StringTable.ReadString(989675), 0, ListSamples.FormatNumberValue(PrimaryCell.LowerBound, LabelText), ValuePrecision, StringTable.ReadString(1201948), 0, PrimaryCell.Seconds, 0, ElementKind, "", 0)
+        AutoReportModule.AppendValues(StringTable.ReadString(990383), 0, ListSamples.FormatNumberValue(PrimaryCell.Scale, UnitName), ValuePrecision, StringTable.ReadString(978941), 0, PrimaryCell.Offsets(0), 0, ElementKind, "", 0)
+        AutoReportModule.AppendValues(StringTable.ReadString(1196387), 0, PrimaryCell.LogLikelihood, ValuePrecision, StringTable.ReadString(1201987), 0, PrimaryCell.Flags, 0, ElementKind, "", 0)
+        AutoReportModule.AppendValues(StringTable.ReadString(1196350), 0, PrimaryCell.Statistic, ValuePrecision, StringTable.ReadString(1140116), 0, PrimaryCell.Trials, 0, ElementKind, "", 0)
+        AutoReportModule.AppendValues(StringTable.ReadString(1202030), 0, _subModel.NumBs, ValuePrecision, StringTable.ReadString(923592), 0, PrimaryCell.Title, 0, ElementKind, "", 0)
         ' The separation note is framed by the same string above and below it.
         If _subModel.CSeparation = 1 Then
             AutoReportModule.AddFooterText(StringTable.ReadString(1196585), 0, ElementKind, 0)
@@ -136,7 +136,7 @@ Partial Friend NotInheritable Class AreaCalculator
 
         MatrixFormat.Page = ElementKind.Ptt
         ' Set up heading lines information.
-        MatrixFormat.Dbl = FactorCount
+        MatrixFormat.Dbl = ValuePrecision
 
         ' Checkpoint 2 asks for two heading lines; any other value gives one.
         If Checkpoint = 2 Then

@@ -56,16 +56,16 @@ Namespace Reporting
             PrimaryCell.Slope = Math.Abs(DistributionFunctions.NormalQuantile(PrimaryCell.Deviance / 2))
             ' For example, Deviance 0.05 gives a Summary built from 95.
             PrimaryCell.Summary = Format(100 * (1 - PrimaryCell.Deviance), StringTable.ReadString(921568))
-            FactorCount = CInt(PanelObjects(11).V(0))
+            ValuePrecision = CInt(PanelObjects(11).V(0))
             ' A panel value of 1 becomes 0, and every other value becomes 2.
-            If FactorCount = 1 Then FactorCount = 0 Else FactorCount = 2
-            UnitName = ListSamples.BuildDigitPattern(PanelObjects(27).V(0), FactorCount)
-            HeaderText = ListSamples.BuildDigitPattern(PanelObjects(28).V(0), FactorCount)
-            ModelName = ListSamples.BuildDigitPattern(PanelObjects(29).V(0), FactorCount)
-            OutputPath = ListSamples.BuildDigitPattern(PanelObjects(30).V(0), FactorCount)
-            LabelText = ListSamples.BuildDigitPattern(PanelObjects(31).V(0), FactorCount)
-            NoteText = ListSamples.BuildDigitPattern(PanelObjects(32).V(0), FactorCount)
-            FooterText = ListSamples.BuildDigitPattern(PanelObjects(44).V(0), FactorCount)
+            If ValuePrecision = 1 Then ValuePrecision = 0 Else ValuePrecision = 2
+            UnitName = ListSamples.BuildDigitPattern(PanelObjects(27).V(0), ValuePrecision)
+            HeaderText = ListSamples.BuildDigitPattern(PanelObjects(28).V(0), ValuePrecision)
+            ModelName = ListSamples.BuildDigitPattern(PanelObjects(29).V(0), ValuePrecision)
+            OutputPath = ListSamples.BuildDigitPattern(PanelObjects(30).V(0), ValuePrecision)
+            LabelText = ListSamples.BuildDigitPattern(PanelObjects(31).V(0), ValuePrecision)
+            NoteText = ListSamples.BuildDigitPattern(PanelObjects(32).V(0), ValuePrecision)
+            FooterText = ListSamples.BuildDigitPattern(PanelObjects(44).V(0), ValuePrecision)
             ListSamples.LoadDefaultSizes(Checkpoint, Grade)
 
             ' Reads the same panel entries as Timeout and Trials above.

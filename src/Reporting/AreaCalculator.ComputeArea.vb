@@ -113,7 +113,7 @@ Namespace Reporting
                     ' This sentinel fills the column for rows that have no curve point.
                     Tolerance = -1.7E+308
                 End If
-                AutoReportModule.AppendValues(ListSamples.FormatNumberValue(PrimaryCell.Vector(PageCount), UnitName), FactorCount, Result.Estimate, FactorCount, Result.Offset, FactorCount, Result.ScaleFactor, FactorCount, Result.Skewness, FactorCount, ListSamples.FormatNumberValue(Result.Counter, UnitName), FactorCount, ListSamples.FormatNumberValue(Result.CeilingValue, UnitName), FactorCount, ListSamples.FormatNumberValue(Tolerance, UnitName), FactorCount, ListSamples.FormatNumberValue(Deviance, UnitName), FactorCount, "", FactorCount, ElementKind, "", 0)
+                AutoReportModule.AppendValues(ListSamples.FormatNumberValue(PrimaryCell.Vector(PageCount), UnitName), ValuePrecision, Result.Estimate, ValuePrecision, Result.Offset, ValuePrecision, Result.ScaleFactor, ValuePrecision, Result.Skewness, ValuePrecision, ListSamples.FormatNumberValue(Result.Counter, UnitName), ValuePrecision, ListSamples.FormatNumberValue(Result.CeilingValue, UnitName), ValuePrecision, ListSamples.FormatNumberValue(Tolerance, UnitName), ValuePrecision, ListSamples.FormatNumberValue(Deviance, UnitName), ValuePrecision, "", ValuePrecision, ElementKind, "", 0)
             Next
             AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(1194623), 0, ElementKind, 0)
             AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(295317), 0, ElementKind, 0)

@@ -181,7 +181,7 @@ Partial Friend NotInheritable Class AreaCalculator
 				End Select
 				If Margin = 1 Then
 					If Repeat = 0 Then BuildReport()
-					AutoReportModule.AppendValues(_rowValues(1), FactorCount, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), FactorCount, _rowValues(5), FactorCount, _rowValues(6), FactorCount, _rowValues(7), FactorCount, _rowValues(8), FactorCount, ElementKind, "", 0)
+					AutoReportModule.AppendValues(_rowValues(1), ValuePrecision, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, _rowValues(8), ValuePrecision, ElementKind, "", 0)
 					Repeat = Repeat + 1
 				End If
 			End If

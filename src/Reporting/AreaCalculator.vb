@@ -34,7 +34,7 @@ Partial Friend NotInheritable Class AreaCalculator
     Private FirstIndex As Int32
     Private LastIndex As Int32
     Private Factors As Factors.FactorType()
-    Private FactorCount As Int32
+    Private ValuePrecision As Int32
 
     Private HeaderText As String
     Private FooterText As String

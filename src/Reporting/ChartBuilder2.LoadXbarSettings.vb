@@ -497,9 +497,9 @@ skiphere2:
         _parameters.NumRows = _pageNumber
         _parameters.RowStart = 1
         _parameters.RowStop = _parameters.NumRows
-        _sampleSize = _panelObjects(45).V(0)
+        ValuePrecision = _panelObjects(45).V(0)
         ' 1 maps to 0, and any other value maps to 2.
-        If _sampleSize = 1 Then _sampleSize = 0 Else _sampleSize = 2
+        If ValuePrecision = 1 Then ValuePrecision = 0 Else ValuePrecision = 2
 
         AutoReportModule.ResetDocumentState(_heSettings)
 

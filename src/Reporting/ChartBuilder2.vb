@@ -54,7 +54,7 @@ Namespace Reporting
 		Private _d3Factor As Double
 		Private _minValue As Double
 		Private _maxValue As Double
-		Private _sampleSize As Integer ' 17P as
+		Private ValuePrecision As Integer ' 17P as
 		Private _degreesOfFreedom As Integer ' 17P b
 		''' <summary>
 		''' This stays Nothing until a ReDim sizes it. UBound or For Each on it before then throws

@@ -326,9 +326,9 @@ Namespace Reporting
 			_chartParams.NumRows = _printHeight
 			_chartParams.RowStart = 1
 			_chartParams.RowStop = _chartParams.NumRows
-			_groupCount = _panelObjects(39).V(0)
+			ValuePrecision = _panelObjects(39).V(0)
 			' A panel value of 1 maps to 0, and every other value maps to 2.
-			If _groupCount = 1 Then _groupCount = 0 Else _groupCount = 2
+			If ValuePrecision = 1 Then ValuePrecision = 0 Else ValuePrecision = 2
 			Call AutoReportModule.ResetDocumentState(_heInfo)
 			Call InitVariableList()
 			Call SetReportTitle()

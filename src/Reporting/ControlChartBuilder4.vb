@@ -59,7 +59,7 @@ Partial Friend NotInheritable Class ControlChartBuilder4
   Dim _hiddenCount As Integer
   Dim _selectedIndex As Integer
   Dim _focusIndex As Integer
-  Dim _groupCount As Integer
+  Dim ValuePrecision As Integer
   Dim _dimensionCount As Integer
   Dim _rankCount As Integer
   Dim _flagMask As Integer

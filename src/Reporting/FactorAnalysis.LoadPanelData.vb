@@ -22,8 +22,8 @@ Friend NotInheritable Partial Class FactorAnalysis
         StringTables2.LoadStringTable(procId, MessageTable)
         ListSamples.LoadDefaultSizes([Nothing], 0)
 
-        DoubleFlag = PanelObjects(11).V(0)
-        If DoubleFlag = 1 Then DoubleFlag = 0 Else DoubleFlag = 2
+        ValuePrecision = PanelObjects(11).V(0)
+        If ValuePrecision = 1 Then ValuePrecision = 0 Else ValuePrecision = 2
         PictureSizeMode = PanelObjects(9).V(0)
 
         GroupCount = SpecialFunctions.ToDouble2(PanelObjects(8).V(0))

@@ -12,7 +12,7 @@ Namespace Reporting
             '
             Printer.Page = Report.Ptt
             Printer.SectionTitle = MessageTable(21) + StringTable.ReadString(50523) + LabelPrefix + StringTable.ReadString(50523) + MessageTable(22)
-            Printer.Dbl = DoubleFlag
+            Printer.Dbl = ValuePrecision
             For ColumnCursor = 1 To 6
                 Printer.ColFormat(ColumnCursor) = StringTable.ReadString(917563)
             Next ColumnCursor
@@ -49,7 +49,7 @@ Namespace Reporting
             '
             Printer.Page = Report.Ptt
             Printer.SectionTitle = MessageTable(21) + StringTable.ReadString(50523) + LabelSuffix + StringTable.ReadString(50523) + MessageTable(22)
-            Printer.Dbl = DoubleFlag
+            Printer.Dbl = ValuePrecision
             For ColumnCursor = 1 To 6
                 Printer.ColFormat(ColumnCursor) = StringTable.ReadString(917563)
             Next ColumnCursor
@@ -95,7 +95,7 @@ Namespace Reporting
             '
             Printer.Page = Report.Ptt
             Printer.SectionTitle = MessageTable(50)
-            Printer.Dbl = DoubleFlag
+            Printer.Dbl = ValuePrecision
             For ColumnCursor = 1 To 6
                 Printer.ColFormat(ColumnCursor) = StringTable.ReadString(917563)
             Next ColumnCursor

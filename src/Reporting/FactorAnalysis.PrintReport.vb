@@ -96,7 +96,7 @@ Partial Friend NotInheritable Class FactorAnalysis
 			' each must reach at least that bound.
 			Line1Part = ProcDataHelpers.GetVarDisplayName(Factors(RowIndex), [Nothing], 0)
 
-			AutoReportModule.AppendValues(StatusMessage, 0, Line1Part, 0, ColumnMeans(RowIndex), DoubleFlag, ColumnSquares(RowIndex), DoubleFlag, ObservationTotal, DoubleFlag, Report, "", 0)
+			AutoReportModule.AppendValues(StatusMessage, 0, Line1Part, 0, ColumnMeans(RowIndex), ValuePrecision, ColumnSquares(RowIndex), ValuePrecision, ObservationTotal, ValuePrecision, Report, "", 0)
 		Next
 
 		WriteFooter(0)
@@ -116,7 +116,7 @@ Partial Friend NotInheritable Class FactorAnalysis
 		Else
 			Printer.SectionTitle = MessageTable(26)
 		End If
-		Printer.Dbl = DoubleFlag
+		Printer.Dbl = ValuePrecision
 		For ColumnCursor = 1 To 6
 			Printer.ColFormat(ColumnCursor) = StringTable.ReadString(917563)
 		Next
@@ -179,7 +179,7 @@ Partial Friend NotInheritable Class FactorAnalysis
 			FormatArgs(6) = ListSamples.FormatNumberValue(Label2Value, StringTable.ReadString(946188))
 			FormatArgs(7) = ListSamples.FormatNumberValue(ItemWeight, StringTable.ReadString(917582))
 			FormatArgs(8) = ListSamples.FormatNumberValue(CoefficientVector(RowCursor), StringTable.ReadString(917582))
-			AutoReportModule.AppendValues(FormatArgs(1), 0, FormatArgs(2), DoubleFlag, FormatArgs(3), DoubleFlag, FormatArgs(4), DoubleFlag, FormatArgs(5), DoubleFlag, FormatArgs(6), DoubleFlag, FormatArgs(7), DoubleFlag, FormatArgs(8), DoubleFlag, Report, "", 0)
+			AutoReportModule.AppendValues(FormatArgs(1), 0, FormatArgs(2), ValuePrecision, FormatArgs(3), ValuePrecision, FormatArgs(4), ValuePrecision, FormatArgs(5), ValuePrecision, FormatArgs(6), ValuePrecision, FormatArgs(7), ValuePrecision, FormatArgs(8), ValuePrecision, Report, "", 0)
 		Next
 
 		AutoReportModule.AddFooterText(MessageTable(61), 0, Report, 0)

@@ -105,9 +105,9 @@ Namespace Reporting
                             Call AutoReportModule.AppendValues(FormatArgs(1), 0,
                                             FormatArgs(2), 0,
                                             FormatArgs(3), 0,
-                                            FormatArgs(4), DoubleFlag,
-                                            FormatArgs(5), DoubleFlag,
-                                            FormatArgs(6), DoubleFlag,
+                                            FormatArgs(4), ValuePrecision,
+                                            FormatArgs(5), ValuePrecision,
+                                            FormatArgs(6), ValuePrecision,
                                             Report, "", 0)
                         Case 2
                             FormatArgs(1) = RowCursor
@@ -122,9 +122,9 @@ Namespace Reporting
                             Call AutoReportModule.AppendValues(FormatArgs(1), 0,
                                             FormatArgs(2), 0,
                                             FormatArgs(3), 0,
-                                            FormatArgs(4), DoubleFlag,
-                                            FormatArgs(5), DoubleFlag,
-                                            FormatArgs(6), DoubleFlag,
+                                            FormatArgs(4), ValuePrecision,
+                                            FormatArgs(5), ValuePrecision,
+                                            FormatArgs(6), ValuePrecision,
                                             Report, "", 0)
                         Case 3
                             FormatArgs(1) = RowCursor
@@ -139,9 +139,9 @@ Namespace Reporting
                             Call AutoReportModule.AppendValues(FormatArgs(1), 0,
                                             FormatArgs(2), 0,
                                             FormatArgs(3), 0,
-                                            FormatArgs(4), DoubleFlag,
-                                            FormatArgs(5), DoubleFlag,
-                                            FormatArgs(6), DoubleFlag,
+                                            FormatArgs(4), ValuePrecision,
+                                            FormatArgs(5), ValuePrecision,
+                                            FormatArgs(6), ValuePrecision,
                                             Report, "", 0)
                         Case Else
                             FormatArgs(1) = RowCursor
@@ -156,9 +156,9 @@ Namespace Reporting
                             Call AutoReportModule.AppendValues(FormatArgs(1), 0,
                                             FormatArgs(2), 0,
                                             FormatArgs(3), 0,
-                                            FormatArgs(4), DoubleFlag,
-                                            FormatArgs(5), DoubleFlag,
-                                            FormatArgs(6), DoubleFlag,
+                                            FormatArgs(4), ValuePrecision,
+                                            FormatArgs(5), ValuePrecision,
+                                            FormatArgs(6), ValuePrecision,
                                             Report, "", 0)
 
                     End Select

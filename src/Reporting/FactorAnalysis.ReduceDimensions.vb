@@ -254,7 +254,7 @@ Partial Friend NotInheritable Class FactorAnalysis
 					FormatArgs(ColumnTotal) = ListSamples.FormatNumberValue(TransformedScores(ColumnPointer, ColumnCursor), StringTable.ReadString(917582))
 				Next ColumnCursor
 			
-				AutoReportModule.AppendValues(FormatArgs(1), 0, FormatArgs(2), DoubleFlag, FormatArgs(3), DoubleFlag, FormatArgs(4), DoubleFlag, FormatArgs(5), DoubleFlag, FormatArgs(6), DoubleFlag, FormatArgs(7), DoubleFlag, Report, "", 0)
+				AutoReportModule.AppendValues(FormatArgs(1), 0, FormatArgs(2), ValuePrecision, FormatArgs(3), ValuePrecision, FormatArgs(4), ValuePrecision, FormatArgs(5), ValuePrecision, FormatArgs(6), ValuePrecision, FormatArgs(7), ValuePrecision, Report, "", 0)
 			
 			End If
 		Next ColumnPointer

@@ -31,7 +31,7 @@ Partial Friend NotInheritable Class FactorAnalysis
     Private StatusMessage As String
     Private MinLoading As Double
     Private MaxLoading As Double
-    Private DoubleFlag As Integer
+    Private ValuePrecision As Integer
     Private Label1Value As Double
     Private Label2Value As Double
     Private ErrorCode As Double
