@@ -166,7 +166,7 @@ Namespace Reporting
             ReDim Levels2(11), Reverse(11)
 
             ErrorSS = 0.0#
-            LastValue = 0.0#
+            TotalSS = 0.0#
         End Sub
 
         Private Sub ParseCellCounts()

@@ -444,7 +444,7 @@ Namespace Reporting
                 Next
             End If
 
-            LastValue = Matrix(RowFinal, ColFinal)
+            TotalSS = Matrix(RowFinal, ColFinal)
             ' The error degrees of freedom are the rows used minus one minus every used term's
             ' degrees of freedom. Covariates are taken off afterwards. Example: 30 rows, terms of
             ' 2 and 3 degrees and 1 covariate give 29 - 5 = 24, then 23.

@@ -168,7 +168,7 @@ Partial Friend NotInheritable Class AnalysisEngine
         ' Total degrees of freedom is the observation count minus one, e.g. 20 observations give
         ' 19.
         Buffer(2) = Data.Height - 1
-        Buffer(3) = ListSamples.FormatNumberValue(LastValue, Format.SD)
+        Buffer(3) = ListSamples.FormatNumberValue(TotalSS, Format.SD)
         If TableWanted <> 0 Then
             AutoReportModule.AppendValues(Buffer(1), 0, Buffer(2), ValuePrecision, Buffer(3), ValuePrecision, HeSetting, "", 0)
             AutoReportModule.AppendValues(ErrorTexts(43), 0, Data.Height, ValuePrecision, HeSetting, "", 0)

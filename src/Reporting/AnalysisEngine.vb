@@ -104,7 +104,7 @@ Partial Friend NotInheritable Class AnalysisEngine
     '---------------------------------------------
 
 	'Legend Tab
-    Private LastValue As Double 'Legend Variables
+    Private TotalSS As Double 'Total sum of squares.
     Private FixedFactorCount As Integer 'Number of fixed factors, the extra factor included.
     Private Difference As Double 'Omega Values and Alphas
     Private WordLen As Integer 'Alphas.

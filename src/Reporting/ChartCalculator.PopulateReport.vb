@@ -61,7 +61,7 @@ Partial Friend NotInheritable Class ChartCalculator
 			Next
 		End If
 
-		Saturation = 0
+		TitlesWritten = 0
 
 		GlobalSettings.CurrentSheetFormat.ExtraRows = 100
 
@@ -153,7 +153,7 @@ Partial Friend NotInheritable Class ChartCalculator
 
 				ChartHelpers.PollForCancel()
 
-				If Saturation = 0 Then InitializeText()
+				If TitlesWritten = 0 Then InitializeText()
 
 
 				ChartHelpers.PollForCancel()

@@ -12,13 +12,13 @@ Partial Class ChartCalculator
     End Sub
 
     ''' <summary>
-    ''' Sets the report's title once, before the first factor's sections (Saturation marks it
+    ''' Sets the report's title once, before the first factor's sections (TitlesWritten marks it
     ''' done): the procedure's title, entry 1 of its string table, as the other procedures
     ''' title their reports; each factor then sets its own Line1b.
     ''' </summary>
     Private Sub InitializeText()
         ChartKind.Ptt.Title = Aliases(1)
-        Saturation = 1
+        TitlesWritten = 1
     End Sub
 
     Private Sub WriteGainReport()

@@ -146,7 +146,7 @@ Partial Friend NotInheritable Class ChartCalculator
     Dim TermListOnly As Integer '- Panel object 133: 1 lists the terms instead of running
     Dim ModelString As String '- The model's term list
     Dim ResponseIndex As Integer '- The response being analysed
-    Dim Saturation As Integer '-Title 1 Font Color
+    Dim TitlesWritten As Integer '- 1 once InitializeText has set the report title
     Dim Brightness As Integer '-Sub-Title1 Font Color
     Dim ResponseCount As Integer '- Number of response variables parsed from panel object 1
     Dim ValueLabelMode As Integer '- Value label display mode
