@@ -137,9 +137,9 @@ Partial Friend NotInheritable Class CompatibilitySolver
                 If Len(_errorMessage) > 0 Then
                     GoTo L2
                 End If
-                ' Codes(Total) is read only after SolveCompatibility has returned with no error
+                ' StepModels(BestStep) is read only after SolveCompatibility has returned with no error
                 ' message.
-                CurrentModel = Codes(Total)
+                CurrentModel = StepModels(BestStep)
                 RunChecks()
                 If Len(_errorMessage) > 0 Then
                     GoTo L2

@@ -6,11 +6,11 @@ Partial Friend NotInheritable Class CompatibilitySolver
         Call ResetNotes()
         Beam = 1
         If FactorCount < 4 Then Bay = FactorCount Else Bay = 4
-        ReDim Areas(Strand), Faces(Strand), Groups(Strand), Pressures(Strand), Angles(Strand), Locations(Strand), Codes(Strand), Thicknesses(Strand), Headers(Strand)
+        ReDim ChiSquareChanges(Strand), StepDF(Strand), DFChanges(Strand), FitProbabilities(Strand), ChangeProbabilities(Strand), BaseSteps(Strand), StepModels(Strand), StepChiSquares(Strand), RemovedTerms(Strand)
 
         FitCount = 0 : CurrentModel = ModelString : Call BuildDesign() : If Len(_errorMessage) > 0 Then Return
 
-        Call BuildSegmentTable() : Tick = 1 : Bucket = 0 : Call ProcessNotes() : If Len(_errorMessage) > 0 Then Return
+        Call BuildSegmentTable() : StepRow = 1 : Bucket = 0 : Call ProcessNotes() : If Len(_errorMessage) > 0 Then Return
 
         Description = Prefix
         Pitch = TermCount
@@ -28,11 +28,11 @@ Partial Friend NotInheritable Class CompatibilitySolver
         Next Run
         ChartHelpers.PollForCancel()
 
-        Areas(1) = 0.0R : Thicknesses(1) = LRChiSquares(0) : Faces(1) = FitDF(0) : Codes(1) = FitModels(0)
-        Precision = 1 : Locations(1) = 1 : Headers(1) = _messages(70)
+        ChiSquareChanges(1) = 0.0R : StepChiSquares(1) = LRChiSquares(0) : StepDF(1) = FitDF(0) : StepModels(1) = FitModels(0)
+        BaseStep = 1 : BaseSteps(1) = 1 : RemovedTerms(1) = _messages(70)
         ' The first row is the starting model, with its own fit probability and no change.
-        Pressures(1) = 1 - DistributionFunctions.ChiSquareCdf(Thicknesses(Tick), Faces(Tick))
-        Angles(1) = 0.0R
+        FitProbabilities(1) = 1 - DistributionFunctions.ChiSquareCdf(StepChiSquares(StepRow), StepDF(StepRow))
+        ChangeProbabilities(1) = 0.0R
         Call WriteHeader()
         Call WriteGroupRow()
 
@@ -43,10 +43,10 @@ Partial Friend NotInheritable Class CompatibilitySolver
             savedMarkers(_rowIndex) = Markers(_rowIndex)
         Next _rowIndex
         Passes = 0
-        Total = Precision
+        BestStep = BaseStep
 
         Do
-            Girder = 0
+            AdmissibleCount = 0
             For Iterations = 1 To Pitch
                 If Iterations Mod 8 = 0 Then ChartHelpers.PollForCancel()
                 Segments = 0
@@ -102,44 +102,44 @@ Partial Friend NotInheritable Class CompatibilitySolver
                 Call ComputeDistribution() : If Len(_errorMessage) > 0 Then Return
                 Bucket = 1 : Call ProcessNotes() : If Len(_errorMessage) > 0 Then Return
 
-                Tick = Tick + 1
-                Locations(Tick) = Precision
-                Headers(Tick) = terms(Iterations)
-                Codes(Tick) = CurrentModel
-                Thicknesses(Tick) = LRChiSquares(0)
-                Faces(Tick) = FitDF(0)
+                StepRow = StepRow + 1
+                BaseSteps(StepRow) = BaseStep
+                RemovedTerms(StepRow) = terms(Iterations)
+                StepModels(StepRow) = CurrentModel
+                StepChiSquares(StepRow) = LRChiSquares(0)
+                StepDF(StepRow) = FitDF(0)
                 ' This is the change in degrees of freedom relative to the current base row; for
                 ' example, a base with 2 df and a candidate with 5 df gives 3.
-                Groups(Tick) = FitDF(0) - Faces(Precision)
-                Areas(Tick) = Math.Abs(LRChiSquares(0) - Thicknesses(Precision))
-                Pressures(Tick) = 1 - DistributionFunctions.ChiSquareCdf(Thicknesses(Tick), Faces(Tick))
-                Angles(Tick) = 1 - DistributionFunctions.ChiSquareCdf(Areas(Tick), Groups(Tick))
+                DFChanges(StepRow) = FitDF(0) - StepDF(BaseStep)
+                ChiSquareChanges(StepRow) = Math.Abs(LRChiSquares(0) - StepChiSquares(BaseStep))
+                FitProbabilities(StepRow) = 1 - DistributionFunctions.ChiSquareCdf(StepChiSquares(StepRow), StepDF(StepRow))
+                ChangeProbabilities(StepRow) = 1 - DistributionFunctions.ChiSquareCdf(ChiSquareChanges(StepRow), DFChanges(StepRow))
                 ' A removal is admissible only if the reduced model still fits above MinFitProbability and the
                 ' chi-square actually changes; among admissible rows, the one with the highest fit
                 ' probability wins.
-                If Pressures(Tick) > MinFitProbability And Areas(Tick) > 0.0R Then
-                    Girder = Girder + 1
-                    If Girder = 1 Then
-                        [Yield] = Pressures(Tick) : Total = Tick
-                    ElseIf Pressures(Tick) > [Yield] Then
-                        Total = Tick : [Yield] = Pressures(Tick)
+                If FitProbabilities(StepRow) > MinFitProbability And ChiSquareChanges(StepRow) > 0.0R Then
+                    AdmissibleCount = AdmissibleCount + 1
+                    If AdmissibleCount = 1 Then
+                        BestFitProbability = FitProbabilities(StepRow) : BestStep = StepRow
+                    ElseIf FitProbabilities(StepRow) > BestFitProbability Then
+                        BestStep = StepRow : BestFitProbability = FitProbabilities(StepRow)
                     End If
                 End If
                 Call WriteGroupRow()
                 ' The row arrays hold Strand entries, so the search stops once the table is full.
-                If Tick = Strand Then
+                If StepRow = Strand Then
                     _errorMessage = _messages(49) & Strand
                     Return
                 End If
             Next Iterations
 
             ' With no admissible removal, the current model is final.
-            If Girder <= 0 Then Exit Do
+            If AdmissibleCount <= 0 Then Exit Do
 
             ' The chosen row becomes the base that later rows are compared against, and the term
             ' list is rebuilt from its fit.
-            Precision = Total
-            CurrentModel = Codes(Total)
+            BaseStep = BestStep
+            CurrentModel = StepModels(BestStep)
             Call ComputeDistribution() : If Len(_errorMessage) > 0 Then Return
             Call ProcessNotes() : If Len(_errorMessage) > 0 Then Return
 
@@ -160,11 +160,11 @@ Partial Friend NotInheritable Class CompatibilitySolver
         Loop
 
         ' The final table covers all rows computed, with the chosen row as the current one.
-        Strand = Tick
-        Tick = Total
-        Call AutoReportModule.WriteCell(_messages(48) & StringTable.ReadString(50523) & Codes(Total), 0, ElementKind, 2, True, True, "", StringTable.ReadString(50523), 0)
+        Strand = StepRow
+        StepRow = BestStep
+        Call AutoReportModule.WriteCell(_messages(48) & StringTable.ReadString(50523) & StepModels(BestStep), 0, ElementKind, 2, True, True, "", StringTable.ReadString(50523), 0)
 
-        Locations(Total) = Total
+        BaseSteps(BestStep) = BestStep
         Call WriteGroupRow()
         Cutoff = 1
 

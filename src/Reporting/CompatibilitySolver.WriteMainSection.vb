@@ -93,18 +93,18 @@ Partial Friend NotInheritable Class CompatibilitySolver
    End Sub
 
    Private Sub WriteGroupRow()
-      ' Slot 0 is unused. Tick must be a valid index in all nine arrays read below.
+      ' Slot 0 is unused. StepRow must be a valid index in all nine arrays read below.
       Records = New Object(10) {}
-      Records(1) = Tick
-      Records(2) = Locations(Tick)
-      Records(3) = Faces(Tick)
-      Records(4) = ListSamples.FormatNumberValue(Thicknesses(Tick), StringTable.ReadString(946159))
-      Records(5) = ListSamples.FormatNumberValue(Pressures(Tick), StringTable.ReadString(935199))
-      Records(6) = Headers(Tick)
-      Records(7) = Groups(Tick)
-      Records(8) = ListSamples.FormatNumberValue(Areas(Tick), StringTable.ReadString(946159))
-      Records(9) = ListSamples.FormatNumberValue(Angles(Tick), StringTable.ReadString(935199))
-      Records(10) = Codes(Tick)
+      Records(1) = StepRow
+      Records(2) = BaseSteps(StepRow)
+      Records(3) = StepDF(StepRow)
+      Records(4) = ListSamples.FormatNumberValue(StepChiSquares(StepRow), StringTable.ReadString(946159))
+      Records(5) = ListSamples.FormatNumberValue(FitProbabilities(StepRow), StringTable.ReadString(935199))
+      Records(6) = RemovedTerms(StepRow)
+      Records(7) = DFChanges(StepRow)
+      Records(8) = ListSamples.FormatNumberValue(ChiSquareChanges(StepRow), StringTable.ReadString(946159))
+      Records(9) = ListSamples.FormatNumberValue(ChangeProbabilities(StepRow), StringTable.ReadString(935199))
+      Records(10) = StepModels(StepRow)
       ' Columns 1, 6 and 10 (index, header text, code) pass 0 instead of ValuePrecision.
       AutoReportModule.AppendValues(Records(1), 0, Records(2), ValuePrecision, Records(3), ValuePrecision, Records(4), ValuePrecision, Records(5), ValuePrecision, Records(6), 0, Records(7), ValuePrecision, Records(8), ValuePrecision, Records(9), ValuePrecision, Records(10), 0, ElementKind, "", 0)
    End Sub

@@ -34,8 +34,8 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private Iterations As Integer
     Private Status As String
     Private Description As String
-    Private Precision As Integer
-    Private Total As Integer
+    Private BaseStep As Integer
+    Private BestStep As Integer
     Private Tag As String
     Private Flags() As Integer
     Private Selected As Integer
@@ -136,7 +136,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private Ceiling As Double
     Private Loads() As Double
     Private Source As String
-    Private Yield As Double
+    Private BestFitProbability As Double
     Private ModelString As String
     Private Prefix As String
     Private CurrentModel As String
@@ -185,7 +185,7 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private PearsonChiSquares() As Double
     Private Sheet As Integer
     Private Beam As Integer
-    Private Girder As Integer
+    Private AdmissibleCount As Integer
     Private _messages() As String
     ''' <summary>
     ''' Twelve rulers, indexes 0 through 11, created with the class.
@@ -195,18 +195,18 @@ Partial Friend NotInheritable Class CompatibilitySolver
     Private Gauge As Integer
     Private Pressure As Double
     Private Forces() As Double
-    Private Locations() As Integer
-    Private Faces() As Integer
-    Private Groups() As Integer
+    Private BaseSteps() As Integer
+    Private StepDF() As Integer
+    Private DFChanges() As Integer
     Private Cutoff As Integer
-    Private Thicknesses() As Double
+    Private StepChiSquares() As Double
     Private Bay As Integer
-    Private Codes() As String
-    Private Tick As Integer
-    Private Pressures() As Double
-    Private Angles() As Double
-    Private Areas() As Double
-    Private Headers() As String
+    Private StepModels() As String
+    Private StepRow As Integer
+    Private FitProbabilities() As Double
+    Private ChangeProbabilities() As Double
+    Private ChiSquareChanges() As Double
+    Private RemovedTerms() As String
     Private Station As Integer
     ''' <summary>
     ''' Two section lists, indexes 0 and 1.
