@@ -9,7 +9,7 @@ Namespace Reporting
         Private _columnValues As Object()
 
         ''' <summary>
-        ''' Scans cases _firstCase to _intValue93, keeps each numeric variable's range and each
+        ''' Scans cases _firstCase to ObsCount, keeps each numeric variable's range and each
         ''' factor's distinct levels, then sorts the levels and derives the cell counts. Any failure
         ''' sets _errorMessage and exits early.
         ''' </summary>
@@ -42,7 +42,7 @@ Namespace Reporting
             _intValue17 = 0
             ReDim _levelLabels(_blockSize)
             For ColCursor = 1 To _blockSize
-                _levelLabels(ColCursor) = Trim(ProcDataHelpers.FormatValueLabel(FactorSeed, 0, 0, _valueEntries(ColCursor).VarNo))
+                _levelLabels(ColCursor) = Trim(ProcDataHelpers.FormatValueLabel(VarNameMode, 0, 0, _valueEntries(ColCursor).VarNo))
                 If _intValue17 < _valueEntries(ColCursor).VarNo Then
                     _intValue17 = _valueEntries(ColCursor).VarNo
                 End If
@@ -55,7 +55,7 @@ Namespace Reporting
             ReDim _maxValues(LastIndex)
             _designLabel = ""
             For ColCursor = 1 To LastIndex
-                _designLabel &= ProcDataHelpers.GetVarDisplayName(PrimaryFactors(ColCursor), FactorSeed, 0)
+                _designLabel &= ProcDataHelpers.GetVarDisplayName(PrimaryFactors(ColCursor), VarNameMode, 0)
                 If ColCursor < LastIndex Then
                     _designLabel &= StringTable.ReadString(37484)
                 End If
@@ -65,8 +65,8 @@ Namespace Reporting
             Next
 
             Config.Height = 0
-            ReDim _caseWeights(_intValue93)
-            For _caseIndex2 = _firstCase To _intValue93
+            ReDim _caseWeights(ObsCount)
+            For _caseIndex2 = _firstCase To ObsCount
                 ' Every 1000 cases, the loop checks for cancellation and logs progress.
                 If _caseIndex2 Mod 1000 = 0 Then
                     ChartHelpers.PollForCancel()

@@ -23,11 +23,11 @@ Namespace Reporting
             StringTables2.LoadStringTable(procedureId, _messages)
             Dim i, j As Integer
             StyleMapper.AppendLine(_panel.RichTextBox_Notes, _messages(73))
-            ListSamples.LoadDefaultSizes(FactorSeed, _intValue119)
+            ListSamples.LoadDefaultSizes(VarNameMode, ValueLabelMode)
             ' ReDim without Preserve clears these arrays, so values from an earlier run do not
             ' carry over.
             ReDim _intArray02(0)
-            ReDim _intArray08(3)
+            ReDim FixedFactors(3)
             SpecParser.ParseIndexList(1, _panelObjects(1).V(0), GlobalSettings.FirstRowIndex, LastIndex, _intArray02, False, "")
             If LastIndex > 0 Then
                 ' Slot 0 is unused because factors are 1-based. When LastIndex is 0,
@@ -38,7 +38,7 @@ Namespace Reporting
                     CellClassifier.SetFactorDefaults(PrimaryFactors(ColCursor))
                 Next
             End If
-            _intValue116 = 0
+            TitlesWritten = 0
             GlobalSettings.CurrentSheetFormat.ExtraRows = 100
             AutoReportModule.ResetDocumentState(Style)
             ChartHelpers.PollForCancel()
@@ -47,23 +47,23 @@ Namespace Reporting
             ' L2 skips the RestoreOutputView call at L0.
             If Len(_errorMessage) > 0 Then GoTo L2
             ChartHelpers.PollForCancel()
-            If _intValue115 = 1 Then
-                InputText = StringTable.ReadString(639277)
+            If TermListOnly = 1 Then
+                ModelString = StringTable.ReadString(639277)
             End If
             MarkFixedFactor()
-            PatternTables.BuildTables(Config.ColumnIndex, _intValue114, Config.StartIndex, EntryCount, _intMatrix01, Labels, _intArray08, Counts, FactorTypes)
+            PatternTables.BuildTables(Config.ColumnIndex, ExtraFactor, Config.StartIndex, ErrorTerm, _intMatrix01, TermNames, FixedFactors, TermDF, FactorTypes)
             ChartHelpers.PollForCancel()
-            ' When _intValue115 is 1, only the label text is built and put into panel object 24.
+            ' When TermListOnly is 1, only the label text is built and put into panel object 24.
             ' No design is solved and no report is written.
-            If _intValue115 = 1 Then
+            If TermListOnly = 1 Then
                 BuildLabelText()
-                _panelObjects(24).V(0) = InputText
-                PatternTables.UpdatePanelText(24, InputText, _panel)
+                _panelObjects(24).V(0) = ModelString
+                PatternTables.UpdatePanelText(24, ModelString, _panel)
                 MsgBox(_messages(65), MsgBoxStyle.OkOnly)
             Else
                 ParseInput()
                 If Len(_errorMessage) > 0 Then GoTo L2
-                PatternTables.BuildNames(Config, FactorTypes, EntryCount, _intValue114, Selected, Labels, _rowNotes, Modes, _intMatrix01)
+                PatternTables.BuildNames(Config, FactorTypes, ErrorTerm, ExtraFactor, Selected, TermNames, _rowNotes, Modes, _intMatrix01)
                 BuildDesign()
                 If Len(_errorMessage) > 0 Then GoTo L2
                 ChartHelpers.PollForCancel()
@@ -89,7 +89,7 @@ Namespace Reporting
                         RefreshResults()
                     End If
                     ChartHelpers.PollForCancel()
-                    If _intValue116 = 0 Then
+                    If TitlesWritten = 0 Then
                         SetTitleBlock()
                     End If
                     ChartHelpers.PollForCancel()
@@ -151,7 +151,7 @@ Namespace Reporting
             End If
 L0:
             ' In label-text mode the output view is left as it is.
-            If _intValue115 <> 1 Then
+            If TermListOnly <> 1 Then
                 AutoReportModule.RestoreOutputView(True)
             End If
             Cursor.Current = Cursors.Default

@@ -12,27 +12,27 @@ Namespace Reporting
 
 			' ReDim zeroes these arrays on every call, which the running sums in the loop rely on.
 			' Skipped or zero-weight entries stay 0.
-			ReDim Deviations(EntryCount)
-			ReDim Totals(EntryCount)
-			ReDim Accumulators(EntryCount)
-			ReDim Results(EntryCount)
-			' Entries run 1 to EntryCount, but only entries below EntryCount are projected. Entry
-			' EntryCount is the slice the correlation matrix is built from below.
-			For ColCursor = 1 To EntryCount
+			ReDim Deviations(ErrorTerm)
+			ReDim Totals(ErrorTerm)
+			ReDim Accumulators(ErrorTerm)
+			ReDim Results(ErrorTerm)
+			' Entries run 1 to ErrorTerm, but only entries below ErrorTerm are projected. Entry
+			' ErrorTerm is the slice the correlation matrix is built from below.
+			For ColCursor = 1 To ErrorTerm
 				CurrentCount = 1
 				ChartHelpers.PollForCancel()
 
-				If ColCursor < EntryCount Then
+				If ColCursor < ErrorTerm Then
 					If ActiveFlags(ColCursor) = 1 Then
 
-						CurrentLabel = Labels(ColCursor, 0)
-						CurrentCount = Counts(ColCursor)
+						CurrentLabel = TermNames(ColCursor, 0)
+						CurrentCount = TermDF(ColCursor)
 						CurrentWeight = CurrentCount
 						If LinkedIndices(ColCursor) > 0 Then
-							If LinkedIndices(ColCursor) = EntryCount Then
-								LastWeight = Counts(EntryCount)
+							If LinkedIndices(ColCursor) = ErrorTerm Then
+								LastWeight = TermDF(ErrorTerm)
 							Else
-								LastWeight = Counts(LinkedIndices(ColCursor))
+								LastWeight = TermDF(LinkedIndices(ColCursor))
 							End If
 
 							For Offset = 1 To LastIndex
@@ -59,7 +59,7 @@ Namespace Reporting
 							' If either count is zero, the projection is skipped and the entry's
 							' results keep their zeroed values.
 							If CurrentWeight > 0.0# And LastWeight > 0.0# Then
-								If EntryCount = LinkedIndices(ColCursor) Then
+								If ErrorTerm = LinkedIndices(ColCursor) Then
 									RotationSign = (-1)
 								Else
 									RotationSign = 0
@@ -94,9 +94,9 @@ Namespace Reporting
 
 					' Covariance over the product of square-rooted diagonals gives a correlation.
 					' A product at or below ChartScale yields 0 instead of dividing by near zero.
-					ScratchValue = Math.Sqrt(Tensor(EntryCount, RowIndexA, LayerIndexA)) * Math.Sqrt(Tensor(EntryCount, RowIndexB, ColumnRef))
+					ScratchValue = Math.Sqrt(Tensor(ErrorTerm, RowIndexA, LayerIndexA)) * Math.Sqrt(Tensor(ErrorTerm, RowIndexB, ColumnRef))
 					If (ScratchValue > GlobalSettings.ChartScale) Then
-						ScratchValue = Tensor(EntryCount, LayerIndexD, LayerIndexC) / ScratchValue
+						ScratchValue = Tensor(ErrorTerm, LayerIndexD, LayerIndexC) / ScratchValue
 					Else
 						ScratchValue = 0.0#
 					End If

@@ -80,7 +80,7 @@ Partial Friend NotInheritable Class DesignBuilder
 			ChartHelpers.PollForCancel()
 			If activeStates(StateCursor) = 1 Then
 				For TokenCursor = 1 To Config.TermCount
-					CurrentToken = Labels(TokenCursor, 0)
+					CurrentToken = TermNames(TokenCursor, 0)
 					If Selected(TokenCursor) = 1 Then
 						TextLength = Len(CurrentToken)
 						' ReDim clears the counts for each term, so factors not named in the label
@@ -148,8 +148,8 @@ Partial Friend NotInheritable Class DesignBuilder
 		_intValue36 = 0
 		For TokenCursor = 1 To Config.TermCount
 			If Selected(TokenCursor) = 1 Then
-				TextLength = Len(Labels(TokenCursor, 0))
-				CurrentCount = Counts(TokenCursor)
+				TextLength = Len(TermNames(TokenCursor, 0))
+				CurrentCount = TermDF(TokenCursor)
 				
 				For ColCursor = 1 To CurrentCount
 					
@@ -160,7 +160,7 @@ Partial Friend NotInheritable Class DesignBuilder
 					_intValue35 = ColCursor - 1
 					
 					For ColumnIndex3 = 1 To TextLength
-						_intValue34 = Asc(Mid(Labels(TokenCursor, 0), ColumnIndex3, 1)) - 64
+						_intValue34 = Asc(Mid(TermNames(TokenCursor, 0), ColumnIndex3, 1)) - 64
 						' FirstSeen must be at least 2 here, or the Mod divides by zero.
 						_intValue33 = FirstSeen(_intValue34) - 1
 						_intValue32 = _intValue35 Mod _intValue33

@@ -32,17 +32,17 @@ Partial Friend NotInheritable Class DesignBuilder
             Exit Sub
         End If
 
-        _intValue23 = _panelObjects(23).V(0)
+        ModelChoice = _panelObjects(23).V(0)
 
         ' Code 0 uses a fixed string, 1 to 4 puts the number in front of a fixed suffix, and any
         ' other code takes the text typed in panel 24.
-        Select Case _intValue23
-            Case 0 : InputText = StringTable.ReadString(639277)
-            Case 1 To 4 : InputText = Format(_intValue23) & StringTable.ReadString(829458)
-            Case Else : InputText = _panelObjects(24).V(0)
+        Select Case ModelChoice
+            Case 0 : ModelString = StringTable.ReadString(639277)
+            Case 1 To 4 : ModelString = Format(ModelChoice) & StringTable.ReadString(829458)
+            Case Else : ModelString = _panelObjects(24).V(0)
         End Select
 
-        _intValue115 = _panelObjects(25).V(0)
+        TermListOnly = _panelObjects(25).V(0)
         _scatterPlotBuilder.VertAxisScaling = _panelObjects(71).V(0)
         _scatterPlotBuilder.ConnectPoints = _panelObjects(72).V(0)
         _intValue110 = _panelObjects(30).V(0)
@@ -59,13 +59,13 @@ Partial Friend NotInheritable Class DesignBuilder
         _intValue54 = _panelObjects(40).V(0)
         _intValue51 = _panelObjects(41).V(0)
 
-        _intValue22 = ProcDataHelpers.GetNonEmptyRowCount()
+        TotalRows = ProcDataHelpers.GetNonEmptyRowCount()
         _firstCase = 1
-        _intValue93 = _intValue22
+        ObsCount = TotalRows
 
         ValuePrecision = _panelObjects(27).V(0)
-        ' A panel value of 1 gives a spacer of 0; every other value gives 2. This spacer goes
-        ' between each report column.
+        ' A panel value of 1 gives precision 0 (Double); every other value gives 2 (Single), the
+        ' precision of each written value.
         If ValuePrecision = 1 Then
             ValuePrecision = 0
         Else
@@ -78,71 +78,71 @@ Partial Friend NotInheritable Class DesignBuilder
 
     Private Sub MarkFixedFactor()
         ' The fixed factor sits one slot past the last configured factor.
-        _intValue114 = Config.FactorCount + 1
+        ExtraFactor = Config.FactorCount + 1
 
         ' ReDim clears any entries recorded by an earlier call.
-        ReDim _intArray08(3)
-        FactorTypes(_intValue114).Fixed = -1
-        _intValue21 = _intValue21 + 1
-        _intArray08(_intValue21) = _intValue114
+        ReDim FixedFactors(3)
+        FactorTypes(ExtraFactor).Fixed = -1
+        FixedFactorCount = FixedFactorCount + 1
+        FixedFactors(FixedFactorCount) = ExtraFactor
     End Sub
 
     Private Sub BuildLabelText()
-        InputText = ""
+        ModelString = ""
 
         For TokenCursor = 1 To Config.LabelCount
-            _textValue05 = Labels(TokenCursor, 0)
+            _textValue05 = TermNames(TokenCursor, 0)
 
             ' The separator goes between labels only, never after the last one.
             If TokenCursor < Config.LabelCount Then _textValue05 = _textValue05 _
                                                                    & StringTable.ReadString(393449)
 
-            InputText = InputText & _textValue05
+            ModelString = ModelString & _textValue05
         Next
     End Sub
 
     Private Sub ParseInput()
         MatchCount = 0
 
-        ListSamples.RemoveAllOccurrences(InputText, StringTable.ReadString(50523))
+        ListSamples.RemoveAllOccurrences(ModelString, StringTable.ReadString(50523))
         ' All matching below compares against this uppercased text.
-        InputText = UCase(InputText)
-        TextLength = Len(InputText)
+        ModelString = UCase(ModelString)
+        TextLength = Len(ModelString)
         ' Text that compares at or below this string is rejected with message 69 before any
         ' selection is made.
-        If InputText <= StringTable.ReadString(50523) Then
+        If ModelString <= StringTable.ReadString(50523) Then
             _errorMessage = _messages(69)
             Exit Sub
         End If
 
         ' Selections are rebuilt from zero on every parse.
-        ReDim Selected(EntryCount)
+        ReDim Selected(ErrorTerm)
 
-        Select Case InputText
+        Select Case ModelString
             Case StringTable.ReadString(639277)
-                For ColCursor = 1 To EntryCount
+                For ColCursor = 1 To ErrorTerm
                     Selected(ColCursor) = 1
                 Next ColCursor
-                MatchCount = EntryCount
+                MatchCount = ErrorTerm
 
             Case StringTable.ReadString(921160), StringTable.ReadString(921169), _
                     StringTable.ReadString(921178), StringTable.ReadString(921187)
 
                 ' The first character sets the maximum label length.
-                LengthLimit = Val(Mid(InputText, 1, 1))
+                LengthLimit = Val(Mid(ModelString, 1, 1))
 
                 For ColCursor = 1 To Config.LabelCount
-                    If InStr(Labels(ColCursor, 0), _
+                    If InStr(TermNames(ColCursor, 0), _
                              StringTable.ReadString(37525)) = 0 Then
 
-                        ' Labels without the marker substring must fit the limit. Labels with it
+                        ' TermNames without the marker substring must fit the limit. TermNames with it
                         ' get two extra characters, so a limit of 3 allows 5.
-                        If Len(Labels(ColCursor, 0)) <= LengthLimit Then
+                        If Len(TermNames(ColCursor, 0)) <= LengthLimit Then
                             Selected(ColCursor) = 1
                             MatchCount = MatchCount + 1
                         End If
                     Else
-                        If Len(Labels(ColCursor, 0)) <= LengthLimit + 2 Then
+                        If Len(TermNames(ColCursor, 0)) <= LengthLimit + 2 Then
                             Selected(ColCursor) = 1
                             MatchCount = MatchCount + 1
                         End If
@@ -151,7 +151,7 @@ Partial Friend NotInheritable Class DesignBuilder
 
                 ' This counts the last entry, which is always selected below.
                 MatchCount = MatchCount + 1
-                Selected(EntryCount) = 1
+                Selected(ErrorTerm) = 1
 
             Case Else
                 CurrentToken = ""
@@ -160,7 +160,7 @@ Partial Friend NotInheritable Class DesignBuilder
                 ' A token ends at a separator or at the last character, so the final token needs
                 ' no trailing separator.
                 For ColCursor = 1 To TextLength
-                    CurrentLabel = Mid$(InputText, _
+                    CurrentLabel = Mid$(ModelString, _
                                         ColCursor, 1)
 
                     If CurrentLabel <> StringTable.ReadString(393449) Then _
@@ -169,20 +169,20 @@ Partial Friend NotInheritable Class DesignBuilder
 
                     If CurrentLabel = StringTable.ReadString(393449) Or _
                            ColCursor = TextLength Then
-                        For ColumnIndex3 = 1 To EntryCount
-                            If CurrentToken = Labels(ColumnIndex3, 0) Then
+                        For ColumnIndex3 = 1 To ErrorTerm
+                            If CurrentToken = TermNames(ColumnIndex3, 0) Then
                                 Selected(ColumnIndex3) = 1
-                                ' Pushing the loop variable past EntryCount ends the search early.
-                                ' A match leaves it at EntryCount + 11 and a miss at EntryCount +
+                                ' Pushing the loop variable past ErrorTerm ends the search early.
+                                ' A match leaves it at ErrorTerm + 11 and a miss at ErrorTerm +
                                 ' 1.
-                                ColumnIndex3 = EntryCount + 10
+                                ColumnIndex3 = ErrorTerm + 10
                                 CurrentToken = ""
                                 MatchCount = MatchCount + 1
                             End If
                         Next ColumnIndex3
 
-                        ' This test separates a miss from a match only while EntryCount + 1 <
-                        ' LabelCount + 4 <= EntryCount + 11.
+                        ' This test separates a miss from a match only while ErrorTerm + 1 <
+                        ' LabelCount + 4 <= ErrorTerm + 11.
                         If ColumnIndex3 < Config.LabelCount + 4 Then
                             _errorMessage = _messages(70) _
                                             + CurrentToken + _
@@ -193,7 +193,7 @@ Partial Friend NotInheritable Class DesignBuilder
                 Next ColCursor
 
                 ' The last entry is included whatever was typed.
-                Selected(EntryCount) = 1
+                Selected(ErrorTerm) = 1
         End Select
 
         CurrentToken = ""
@@ -201,11 +201,11 @@ Partial Friend NotInheritable Class DesignBuilder
     End Sub
 
     Private Sub ProcessSelectedRows()
-        ReDim LinkedIndices(EntryCount)
+        ReDim LinkedIndices(ErrorTerm)
         For ColCursor = 1 To Config.LabelCount
             If ActiveFlags(ColCursor) = 1 Then _
-                   PatternTables.ResolveLabel(ColCursor, EntryCount, _rowNotes, _
-                       Labels, LinkedIndices(ColCursor), _textValue04)
+                   PatternTables.ResolveLabel(ColCursor, ErrorTerm, _rowNotes, _
+                       TermNames, LinkedIndices(ColCursor), _textValue04)
         Next
     End Sub
 
@@ -217,7 +217,7 @@ Partial Friend NotInheritable Class DesignBuilder
             ' A fresh array per row keeps Row(2) blank when the next check skips it.
             ReDim Row(6)
             Row(1) = _
-                ProcDataHelpers.GetVarDisplayName(PrimaryFactors(ColCursor), FactorSeed, 0)
+                ProcDataHelpers.GetVarDisplayName(PrimaryFactors(ColCursor), VarNameMode, 0)
             Row(3) = ColCursor
             _realValue10 = _realValue10 + Magnitudes(ColCursor)
 

@@ -5,10 +5,10 @@ Partial NotInheritable Class DesignBuilder
 
    Private Sub DecodeLabelFactors()
       For TokenCursor = 1 To Config.StartIndex
-         ' Labels containing this string keep the count Counts already holds; only the clamp below
+         ' TermNames containing this string keep the count TermDF already holds; only the clamp below
          ' applies to them.
-         If InStr(Labels(TokenCursor, 0), StringTable.ReadString(37525)) = 0 Then
-            _intValue13 = Len(Labels(TokenCursor, 0))
+         If InStr(TermNames(TokenCursor, 0), StringTable.ReadString(37525)) = 0 Then
+            _intValue13 = Len(TermNames(TokenCursor, 0))
             CharCode = 0
             ColCursor = 1
             CurrentCount = 1
@@ -16,7 +16,7 @@ Partial NotInheritable Class DesignBuilder
             ' be non-empty.
             Do
                CharCode = CharCode + 1
-               _textValue05 = Mid(Labels(TokenCursor, 0), CharCode, 1)
+               _textValue05 = Mid(TermNames(TokenCursor, 0), CharCode, 1)
                If _textValue05 = StringTable.ReadString(37525) Then
                   ColCursor = 0
                ElseIf _textValue05 = StringTable.ReadString(37224) Then
@@ -28,17 +28,17 @@ Partial NotInheritable Class DesignBuilder
                   CurrentCount = CurrentCount * (FirstSeen(Asc(_textValue05) - 64) - ColCursor)
                End If
             Loop Until CharCode = _intValue13
-            Counts(TokenCursor) = CurrentCount
+            TermDF(TokenCursor) = CurrentCount
          End If
          ' A negative product is stored as zero, so later divisions by this count are skipped.
-         If Counts(TokenCursor) < 0 Then
-            Counts(TokenCursor) = 0
+         If TermDF(TokenCursor) < 0 Then
+            TermDF(TokenCursor) = 0
          End If
       Next
    End Sub
 
    Private Sub SetTitleBlock()
-      _intValue116 = 1
+      TitlesWritten = 1
       GlobalSettings.CurrentSheetFormat.Anchored = 0
       Style.Ptt.Title = _messages(1)
       Style.Ptt.Line1a = _messages(24)
@@ -59,9 +59,9 @@ Partial NotInheritable Class DesignBuilder
       ' the cell shifted by MatrixSize holds its totals.
       MatrixPrintHelpers.MapTriangularIndex(Offset, Offset, SlotIndex, LayerIndex)
       ' Config.Width carries the error count into the denominator weight and the error row below.
-      Config.Width = Counts(EntryCount)
-      If Counts(EntryCount) > 0 Then
-         LoadFactor = Tensor(EntryCount, SlotIndex, LayerIndex) / Counts(EntryCount)
+      Config.Width = TermDF(ErrorTerm)
+      If TermDF(ErrorTerm) > 0 Then
+         LoadFactor = Tensor(ErrorTerm, SlotIndex, LayerIndex) / TermDF(ErrorTerm)
       Else
          LoadFactor = 0
       End If
@@ -81,19 +81,19 @@ Partial NotInheritable Class DesignBuilder
             ' no active terms gets only the error, total and footer rows.
             If ActiveCount = 1 Then
                AutoReportModule.ApplyRulerJustifications(_rulers(5), Style)
-               AutoReportModule.SetReportTitleOnly(_messages(12) & StringTable.ReadString(50523) & ProcDataHelpers.GetVarDisplayName(PrimaryFactors(Offset), FactorSeed, 0), 0, Style)
+               AutoReportModule.SetReportTitleOnly(_messages(12) & StringTable.ReadString(50523) & ProcDataHelpers.GetVarDisplayName(PrimaryFactors(Offset), VarNameMode, 0), 0, Style)
                AutoReportModule.Invoke(_messages(20), 0, "", 0, _messages(28), 0, _messages(37), 0, "", 0, _messages(97), 0, _messages(39), 0, Style)
                AutoReportModule.Invoke(_messages(30), 0, _messages(21), 0, _messages(25), 0, _messages(26), 0, _messages(27), 0, _messages(98), 0, _messages(44) & Suffix & StringTable.ReadString(37224), 0, Style)
             End If
             ' A fresh row per term leaves cells 5 to 7 empty when no ratio is computed; slot 0 is
             ' never filled.
             Row = New Object(7) {}
-            CurrentLabel = Labels(ColCursor, 0)
-            CurrentCount = Counts(ColCursor)
+            CurrentLabel = TermNames(ColCursor, 0)
+            CurrentCount = TermDF(ColCursor)
             If InStr(CurrentLabel, StringTable.ReadString(37525)) = 2 Then
-               CurrentLabel = CurrentLabel & StringTable.ReadString(437982) & ProcDataHelpers.GetVarDisplayName(FactorTypes(Asc(CurrentLabel) - 64), FactorSeed, 0)
+               CurrentLabel = CurrentLabel & StringTable.ReadString(437982) & ProcDataHelpers.GetVarDisplayName(FactorTypes(Asc(CurrentLabel) - 64), VarNameMode, 0)
             ElseIf Len(CurrentLabel) = 1 Then
-               CurrentLabel = CurrentLabel & StringTable.ReadString(437982) & ProcDataHelpers.GetVarDisplayName(FactorTypes(Asc(CurrentLabel) - 64), FactorSeed, 0)
+               CurrentLabel = CurrentLabel & StringTable.ReadString(437982) & ProcDataHelpers.GetVarDisplayName(FactorTypes(Asc(CurrentLabel) - 64), VarNameMode, 0)
             End If
             Row(1) = CurrentLabel
             Row(2) = CurrentCount
@@ -105,14 +105,14 @@ Partial NotInheritable Class DesignBuilder
                ' LinkedIndices names the term whose mean is the denominator; zero means no ratio
                ' is computed.
                If LinkedIndices(ColCursor) > 0 Then
-                  If LinkedIndices(ColCursor) = EntryCount Then
+                  If LinkedIndices(ColCursor) = ErrorTerm Then
                      LocalLoad = LoadFactor
                      LastWeight = Config.Width
                      If LastWeight = 0 Then
                         LocalLoad = 0
                      End If
                   Else
-                     LastWeight = Counts(LinkedIndices(ColCursor))
+                     LastWeight = TermDF(LinkedIndices(ColCursor))
                      If LastWeight > 0 Then
                         LocalLoad = Tensor(LinkedIndices(ColCursor), SlotIndex, LayerIndex) / LastWeight
                      Else
@@ -151,7 +151,7 @@ Partial NotInheritable Class DesignBuilder
       Row = New Object(4) {}
       Row(1) = _messages(40)
       Row(2) = Config.Width
-      Row(3) = Tensor(EntryCount, SlotIndex, LayerIndex)
+      Row(3) = Tensor(ErrorTerm, SlotIndex, LayerIndex)
       ' The error mean stays blank, not zero, when its count is zero.
       If Config.Width > 0 Then
          Row(4) = LoadFactor

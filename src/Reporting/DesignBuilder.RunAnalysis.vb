@@ -12,7 +12,7 @@ Namespace Reporting
             End With
 
             MatrixSize = 0
-            ReDim ActiveFlags(EntryCount)
+            ReDim ActiveFlags(ErrorTerm)
 
             For TokenCursor = 1 To Config.StartIndex
                 ' ActiveFlags is copied before any deselection below, so it keeps the original
@@ -21,18 +21,18 @@ Namespace Reporting
 
                 If Selected(TokenCursor) = 1 Then
                     ' Entries whose label contains this text are deselected and add no columns.
-                    If InStr(Labels(TokenCursor, 0), StringTable.ReadString(37525)) > 0 Then
+                    If InStr(TermNames(TokenCursor, 0), StringTable.ReadString(37525)) > 0 Then
                         Selected(TokenCursor) = 0
                     Else
-                        MatrixSize = MatrixSize + Counts(TokenCursor)
+                        MatrixSize = MatrixSize + TermDF(TokenCursor)
                     End If
                 End If
             Next TokenCursor
 
             ChartHelpers.PollForCancel()
 
-            Selected(EntryCount) = 0
-            ActiveFlags(EntryCount) = 1
+            Selected(ErrorTerm) = 0
+            ActiveFlags(ErrorTerm) = 1
 
             ' Example: LastIndex 3 plus selected counts of 2 and 4 gives 9 design columns.
             ScanRow = LastIndex + MatrixSize
@@ -57,7 +57,7 @@ Namespace Reporting
             _activeCount = 0
 
             'Accumulate the column sums
-            For _caseIndex2 = _firstCase To _intValue93
+            For _caseIndex2 = _firstCase To ObsCount
                 ' Every 50 cases, the loop polls for cancellation and writes progress.
                 If _caseIndex2 Mod 50 = 0 Then
                     ChartHelpers.PollForCancel()
@@ -96,7 +96,7 @@ Namespace Reporting
                 Next ColCursor
 
                 'Accumulate the cross-products of the deviations
-                For _caseIndex2 = _firstCase To _intValue93
+                For _caseIndex2 = _firstCase To ObsCount
                     If _caseIndex2 Mod 50 = 0 Then
                         ChartHelpers.PollForCancel()
                         StyleMapper.AppendLine(_panel.RichTextBox_Notes, StringTable.ReadString(920735) & CStr(_caseIndex2))

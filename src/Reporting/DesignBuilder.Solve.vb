@@ -19,16 +19,16 @@ Partial Friend NotInheritable Class DesignBuilder
             MatrixPrintHelpers.MapTriangularIndexSafe(LastIndex, LastIndex, _intValue83, _intValue82)
 
 
-            ReDim Tensor(EntryCount, _intValue83, _intValue82)
+            ReDim Tensor(ErrorTerm, _intValue83, _intValue82)
 
             For TokenCursor = 1 To Config.TermCount
 
                 If Selected(TokenCursor) = 1 Then
-                    ' Selected terms own consecutive pivot columns. Counts of 2 and 3 give columns
+                    ' Selected terms own consecutive pivot columns. TermDF of 2 and 3 give columns
                     ' 1..2 and then 3..5.
                     _intValue81 = _intValue84 + 1
 
-                    _intValue84 = _intValue84 + Counts(TokenCursor)
+                    _intValue84 = _intValue84 + TermDF(TokenCursor)
 
                     For _intValue80 = _intValue81 To _intValue84
                         MatrixRoutines.PivotTableau(_intValue80, ScanRow, _matrixB, _intArray21)
@@ -62,7 +62,7 @@ Partial Friend NotInheritable Class DesignBuilder
 
                     ' Only the upper triangle of the symmetric block past MatrixSize is stored,
                     ' since ColumnCounter starts at Offset.
-                    Tensor(EntryCount, LayerIndexD, LayerIndexC) = _matrixB(_intValue75, _intValue74)
+                    Tensor(ErrorTerm, LayerIndexD, LayerIndexC) = _matrixB(_intValue75, _intValue74)
 
                 Next
 
@@ -97,7 +97,7 @@ Partial Friend NotInheritable Class DesignBuilder
 
                     _intValue81 = _intValue84 + 1
 
-                    _intValue84 = _intValue81 + Counts(_intValue71) - 1
+                    _intValue84 = _intValue81 + TermDF(_intValue71) - 1
 
                     For _intValue80 = _intValue81 To _intValue84
                         MatrixRoutines.PivotTableau(_intValue80, ScanRow, _matrixB, _intArray21)
@@ -156,7 +156,7 @@ Partial Friend NotInheritable Class DesignBuilder
             ' removed for each contained term.
             ReDim _realMatrix02(_intValue83, _intValue82), _realMatrix01(_intValue83, _intValue82)
 
-            For _intValue71 = 1 To EntryCount
+            For _intValue71 = 1 To ErrorTerm
 
                 ' Active terms that were not selected start from the unpivoted block and are
                 ' reduced by the lower-order terms they contain.
@@ -196,14 +196,14 @@ Partial Friend NotInheritable Class DesignBuilder
                         If ActiveFlags(TokenCursor) > 0 Then
                             _intValue68 = 1
 
-                            _intValue67 = Len(Labels(TokenCursor, 0))
+                            _intValue67 = Len(TermNames(TokenCursor, 0))
 
                             For ColCursor = 1 To _intValue67
 
                                 ' Each character of the earlier term's label must occur in this
                                 ' term's label. On the first miss the loop index jumps to its end
                                 ' to stop scanning, and the term counts as not contained.
-                                If InStr(Labels(_intValue71, 0), Mid(Labels(TokenCursor, 0), ColCursor, 1)) = 0 Then
+                                If InStr(TermNames(_intValue71, 0), Mid(TermNames(TokenCursor, 0), ColCursor, 1)) = 0 Then
                                     ColCursor = _intValue67
                                     _intValue68 = 0
                                 End If
@@ -215,7 +215,7 @@ Partial Friend NotInheritable Class DesignBuilder
 
                                     _intValue81 = _intValue84 + 1
 
-                                    _intValue84 = _intValue81 + Counts(TokenCursor) - 1
+                                    _intValue84 = _intValue81 + TermDF(TokenCursor) - 1
 
                                     For _intValue80 = _intValue81 To _intValue84
                                         MatrixRoutines.PivotTableau(_intValue80, ScanRow, _matrixB, _intArray21)
@@ -263,7 +263,7 @@ Partial Friend NotInheritable Class DesignBuilder
                                 ' A contained term's count is removed from this term's count. If
                                 ' these reductions go below zero, the error further down is
                                 ' triggered.
-                                Counts(_intValue71) = Counts(_intValue71) - Counts(TokenCursor)
+                                TermDF(_intValue71) = TermDF(_intValue71) - TermDF(TokenCursor)
 
                                 For Offset = 1 To LastIndex
                                     For ColumnCounter = Offset To LastIndex
@@ -296,7 +296,7 @@ Partial Friend NotInheritable Class DesignBuilder
                                 If Selected(TokenCursor) = 1 Then
                                     _intValue81 = _intValue84 + 1
 
-                                    _intValue84 = _intValue81 + Counts(TokenCursor) - 1
+                                    _intValue84 = _intValue81 + TermDF(TokenCursor) - 1
                                 End If
 
                             End If
@@ -312,13 +312,13 @@ Partial Friend NotInheritable Class DesignBuilder
 
             ' The residual count is the variable count less one, minus every active term's count.
             ' For example, 10 variables with active counts 2 and 3 give 10 - 1 - 5 = 4.
-            Counts(EntryCount) = Config.VariableCount - 1   'number of unincorporation vars
+            TermDF(ErrorTerm) = Config.VariableCount - 1   'number of unincorporation vars
 
 
             For TokenCursor = 1 To Config.TermCount
 
                 If ActiveFlags(TokenCursor) > 0 Then
-                    Counts(EntryCount) = Counts(EntryCount) - Counts(TokenCursor)
+                    TermDF(ErrorTerm) = TermDF(ErrorTerm) - TermDF(TokenCursor)
                 End If
 
 
@@ -332,8 +332,8 @@ Partial Friend NotInheritable Class DesignBuilder
                 For ColumnCounter = Offset To LastIndex
                     MatrixPrintHelpers.MapTriangularIndex(Offset, ColumnCounter, LayerIndexD, LayerIndexC)
 
-                    If Math.Abs(Tensor(EntryCount, LayerIndexD, LayerIndexC)) < GlobalSettings.ChartScale Then
-                        Tensor(EntryCount, LayerIndexD, LayerIndexC) = 0
+                    If Math.Abs(Tensor(ErrorTerm, LayerIndexD, LayerIndexC)) < GlobalSettings.ChartScale Then
+                        Tensor(ErrorTerm, LayerIndexD, LayerIndexC) = 0
                     End If
 
 
@@ -343,11 +343,11 @@ Partial Friend NotInheritable Class DesignBuilder
             ChartHelpers.PollForCancel()
 
 
-            For TokenCursor = 1 To EntryCount
+            For TokenCursor = 1 To ErrorTerm
 
                 ' A term left with no degrees of freedom gets an all-zero matrix. A negative count
                 ' records the error and stops, leaving later entries unprocessed.
-                If Counts(TokenCursor) = 0 Then
+                If TermDF(TokenCursor) = 0 Then
                     For Offset = 1 To LastIndex
                         For ColumnCounter = Offset To LastIndex
 
@@ -357,7 +357,7 @@ Partial Friend NotInheritable Class DesignBuilder
                         Next
                     Next
 
-                ElseIf Counts(TokenCursor) < 0 Then
+                ElseIf TermDF(TokenCursor) < 0 Then
 
                     _errorMessage = StringTable.ReadString(827458)
                     Exit Sub

@@ -5,10 +5,10 @@ Namespace Reporting
 
         Private Sub WriteTable()
             ActiveCount = 0
-            For ColCursor = 1 To EntryCount
-                ' The last entry is always written even when its flag is not 1. When EntryCount is
+            For ColCursor = 1 To ErrorTerm
+                ' The last entry is always written even when its flag is not 1. When ErrorTerm is
                 ' 0 no row or heading is written, but the footer and layout still run.
-                If ActiveFlags(ColCursor) = 1 Or ColCursor = EntryCount Then
+                If ActiveFlags(ColCursor) = 1 Or ColCursor = ErrorTerm Then
                     ' A new array for each row leaves Row(3) empty when there is no linked term,
                     ' so no row carries over the previous row's linked label.
                     Row = New Object(5) {}
@@ -19,8 +19,8 @@ Namespace Reporting
                     End If
                     ' The last entry never shows a linked term, and its LinkedIndices slot is
                     ' never read.
-                    If ColCursor < EntryCount AndAlso LinkedIndices(ColCursor) > 0 Then
-                        Row(3) = Labels(LinkedIndices(ColCursor), 0)
+                    If ColCursor < ErrorTerm AndAlso LinkedIndices(ColCursor) > 0 Then
+                        Row(3) = TermNames(LinkedIndices(ColCursor), 0)
                     End If
                     ActiveCount += 1
                     ' The title and column headings go out only just before the first written row.
@@ -30,11 +30,11 @@ Namespace Reporting
                         AutoReportModule.Invoke(_messages(20), 0, "", 0, _messages(30), 0, _messages(29), 0, _messages(22), 0, Style)
                         AutoReportModule.Invoke(_messages(30), 0, _messages(21), 0, _messages(45), 0, _messages(30), 0, _messages(26), 0, Style)
                     End If
-                    Row(1) = Labels(ColCursor, 0)
+                    Row(1) = TermNames(ColCursor, 0)
                     ' Level names are appended only to one-character labels, or to labels where
                     ' that string starts at the second character. The last entry is excluded.
-                    If Len(Labels(ColCursor, 0)) = 1 And ColCursor < EntryCount Then
-                        Dim labelText As String = Labels(ColCursor, 0)
+                    If Len(TermNames(ColCursor, 0)) = 1 And ColCursor < ErrorTerm Then
+                        Dim labelText As String = TermNames(ColCursor, 0)
                         Dim separator As String = StringTable.ReadString(437982)
                         Dim args() As Object = {Row(1)}
                         Dim copyBack() As Boolean = {True}
@@ -45,8 +45,8 @@ Namespace Reporting
                             Row(1) = args(0)
                         End If
                         Row(1) = labelText & separator & _levelLabels(CInt(code - 64))
-                    ElseIf InStr(Labels(ColCursor, 0), StringTable.ReadString(37525)) = 2 And ColCursor < EntryCount Then
-                        Dim labelText As String = Labels(ColCursor, 0)
+                    ElseIf InStr(TermNames(ColCursor, 0), StringTable.ReadString(37525)) = 2 And ColCursor < ErrorTerm Then
+                        Dim labelText As String = TermNames(ColCursor, 0)
                         Dim separator As String = StringTable.ReadString(437982)
                         Dim args() As Object = {Row(1)}
                         Dim copyBack() As Boolean = {True}
@@ -56,7 +56,7 @@ Namespace Reporting
                         End If
                         Row(1) = labelText & separator & _levelLabels(CInt(code - 64))
                     End If
-                    Row(2) = Counts(ColCursor)
+                    Row(2) = TermDF(ColCursor)
                     Row(4) = _rowNotes(ColCursor)
                     AutoReportModule.AppendValues(Row(1), 0, Row(2), 0, Row(5), 0, Row(3), 0, Row(4), 0, Style, "", 0)
                 End If
@@ -67,7 +67,7 @@ Namespace Reporting
 
         Private Sub WriteFactorLine()
             AutoReportModule.ApplyRulerJustifications(_rulers(7), Style)
-            AutoReportModule.SetReportTitleOnly(_messages(14) & StringTable.ReadString(50523) & ProcDataHelpers.GetVarDisplayName(PrimaryFactors(Offset), FactorSeed, 0), 0, Style)
+            AutoReportModule.SetReportTitleOnly(_messages(14) & StringTable.ReadString(50523) & ProcDataHelpers.GetVarDisplayName(PrimaryFactors(Offset), VarNameMode, 0), 0, Style)
             AutoReportModule.Invoke("", 0, "", 0, "", 0, _messages(34), 0, Style)
             AutoReportModule.Invoke(_messages(30), 0, _messages(33), 0, _messages(37), 0, _messages(35), 0, Style)
         End Sub

@@ -28,8 +28,8 @@ Partial Friend NotInheritable Class DesignBuilder
     Private _realValue10 As Double
     Private ActiveCount As Integer
     Private _textValue04, _textValue05 As String
-    Private _intValue21, _intValue22 As Integer
-    Private _intValue23 As Integer
+    Private FixedFactorCount, TotalRows As Integer
+    Private ModelChoice As Integer
     ''' <summary>
     ''' A Short holds -32768 to 32767. Narrowing a larger Integer into it throws OverflowException
     ''' unless overflow checks are turned off.
@@ -112,7 +112,7 @@ Partial Friend NotInheritable Class DesignBuilder
     Private _realValue40 As Double
     Private TargetState, StateCursor, CharCode, _blockLength As Integer
     Private _blockSize As Integer
-    Private _intValue93, _caseIndex2, _firstCase, _activeCount, _intValue97 As Integer
+    Private ObsCount, _caseIndex2, _firstCase, _activeCount, _intValue97 As Integer
     Private _intValue98 As Integer
     Private _errorMessage As String
     Private ScanRow, TokenCursor, MatrixSize As Integer
@@ -123,13 +123,13 @@ Partial Friend NotInheritable Class DesignBuilder
     Private _designLabel As String
     Private _intValue111 As Integer
     Private _intValue112 As Integer
-    Private EntryCount As Integer
-    Private _intValue114 As Integer
-    Private _intValue115 As Integer
-    Private InputText As String
-    Private _intValue116 As Integer
+    Private ErrorTerm As Integer
+    Private ExtraFactor As Integer
+    Private TermListOnly As Integer
+    Private ModelString As String
+    Private TitlesWritten As Integer
     Private ColCursor As Integer
-    Private LastIndex, _intValue119, FactorSeed As Integer
+    Private LastIndex, ValueLabelMode, VarNameMode As Integer
     Private Style As Reporting2.HeType
     Private _scatterPlotInput As Reporting2.ScatPlotInType
     Private _objectValue01 As Object
@@ -163,7 +163,7 @@ Partial Friend NotInheritable Class DesignBuilder
     ''' each is Nothing until a ReDim runs.
     ''' </summary>
     Private FirstSeen(), ShiftedCounts(), Mapping(), _intArray07(), _
-_intArray08(), _intArray09(), Weights2(), LinkedIndices() As Integer
+FixedFactors(), _intArray09(), Weights2(), LinkedIndices() As Integer
     ''' <summary>
     ''' Tensor is three-dimensional and the other two are two-dimensional. ReDim Preserve can change
     ''' only the last dimension of each.
@@ -179,10 +179,10 @@ _intArray08(), _intArray09(), Weights2(), LinkedIndices() As Integer
     Private _realMatrix06(,) As Double
     Private Accumulators(), Results() As Double
     Private _textArray04() As String
-    Private Labels(,) As String
+    Private TermNames(,) As String
     Private _intMatrix01(,) As Integer
     Private _minValues(), _maxValues() As Double
-    Private _intArray16(), _intArray17(), Counts(), Reach() As Integer
+    Private _intArray16(), _intArray17(), TermDF(), Reach() As Integer
     Private _rowNotes() As String
     Private _realArray10() As Double
     Private _intArray20() As Integer
