@@ -122,12 +122,12 @@ Namespace Reporting
                     If _intValue111 <> 0 Then
                         ' _textArray07 is 1-based and filled row by row. Each of the LastIndex
                         ' rows gives ColumnIndex values, plus one _textArray09 entry when
-                        ' _intValue105 > 0. _intValue103 must cover that count. Example: LastIndex
+                        ' _intValue105 > 0. PictureCount must cover that count. Example: LastIndex
                         ' 2, ColumnIndex 3 and _intValue105 > 0 give slots 1-3 from source 1-3,
                         ' slot 4 from _textArray09(1), slots 5-7 from source 4-6, and slot 8 from
                         ' _textArray09(2).
-                        _intValue103 = _intValue104 + _intValue105
-                        ReDim _textArray07(_intValue103)
+                        PictureCount = _intValue104 + _intValue105
+                        ReDim _textArray07(PictureCount)
                         _caseIndex2 = 0
                         For i = 1 To LastIndex
                             For j = 1 To Config.ColumnIndex
@@ -142,7 +142,7 @@ Namespace Reporting
                             End If
                         Next
                         Style.FirstSectionTitle = 1
-                        AutoReportModule.SyncState(_intValue103, _messages(90), 90, 89, 9, _textArray07, _intValue102, _messages, _rulers, _sectionLists, Style)
+                        AutoReportModule.SyncState(PictureCount, _messages(90), 90, 89, 9, _textArray07, _intValue102, _messages, _rulers, _sectionLists, Style)
                     End If
                 End If
                 ChartHelpers.PollForCancel()

@@ -117,7 +117,7 @@ Partial Friend NotInheritable Class DesignBuilder
     Private _errorMessage As String
     Private ScanRow, TokenCursor, MatrixSize As Integer
     Private _intValue102 As Integer
-    Private _intValue103, _intValue104, _intValue105, _intValue106 As Integer
+    Private PictureCount, _intValue104, _intValue105, _intValue106 As Integer
     Private _intValue107, _intValue108 As Integer
     Private _intValue109, _intValue110 As Integer
     Private _designLabel As String
