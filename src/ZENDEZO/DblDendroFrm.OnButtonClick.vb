@@ -609,24 +609,24 @@ Partial Public NotInheritable Class DblDendroFrm
                     End With
                     ' On entry Legend.NumVLab must equal the old NumLines plus NumExtraLines. VLab
                     ' holds the line entries at 0 to NumLines and the extra-line entries after
-                    ' them, and Temp1 is read up to index NumLines + NumExtraLines - 1, which is
+                    ' them, and OldValueLabels is read up to index NumLines + NumExtraLines - 1, which is
                     ' the old NumVLab.
                     Dim NumOld As Integer = _dendroStructure.Legend.NumVLab
-                    Dim Temp1(NumOld) As LegendStructures.LegendGroupType
+                    Dim OldValueLabels(NumOld) As LegendStructures.LegendGroupType
                     Dim i, k As Integer
                     For i = 0 To _dendroStructure.Legend.NumVLab
-                        Temp1(i) = CType(_dendroStructure.Legend.ValueLabels2(i).Clone, LegendStructures.LegendGroupType)
+                        OldValueLabels(i) = CType(_dendroStructure.Legend.ValueLabels2(i).Clone, LegendStructures.LegendGroupType)
                     Next i
                     _dendroStructure.Legend.NumVLab = _dendroStructure.NumLines + _dendroStructure.NumExtraLines
                     ' ReDim without Preserve throws away every VLab entry, so all of them are
-                    ' cloned into Temp1 first and written back by the two loops below.
+                    ' cloned into OldValueLabels first and written back by the two loops below.
                     ReDim _dendroStructure.Legend.ValueLabels2(_dendroStructure.Legend.NumVLab)
                     i = 0
                     ' Entries below the new NumLines keep their index. The slot at NumLines is the
                     ' new line's entry and is built fresh by ConfigureLegendGroup with kind 3.
                     For k = 0 To _dendroStructure.NumLines
                         If k < _dendroStructure.NumLines Then
-                            _dendroStructure.Legend.ValueLabels2(k) = CType(Temp1(k).Clone, LegendStructures.LegendGroupType)
+                            _dendroStructure.Legend.ValueLabels2(k) = CType(OldValueLabels(k).Clone, LegendStructures.LegendGroupType)
                         Else
                             PlotRenderer3.ConfigureLegendGroup(3, _dendroStructure.NumLines, _dendroStructure.Legend.ValueLabels2(k))
                         End If
@@ -636,7 +636,7 @@ Partial Public NotInheritable Class DblDendroFrm
                     ' going from 2 to 3 with 2 extra lines gives NumVLab 5: indices 0 to 2 are
                     ' copied as they are, 3 is new, and 4 and 5 come from old 3 and 4.
                     For k = 1 To _dendroStructure.NumExtraLines
-                        _dendroStructure.Legend.ValueLabels2(k + _dendroStructure.NumLines) = CType(Temp1(k + _dendroStructure.NumLines - 1).Clone, LegendStructures.LegendGroupType)
+                        _dendroStructure.Legend.ValueLabels2(k + _dendroStructure.NumLines) = CType(OldValueLabels(k + _dendroStructure.NumLines - 1).Clone, LegendStructures.LegendGroupType)
                     Next
                     ' List row r shows entry r + 1, so NumLines - 1 is the row of the line just
                     ' added.

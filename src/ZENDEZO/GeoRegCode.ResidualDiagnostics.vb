@@ -117,19 +117,19 @@ Partial Public NotInheritable Class GeoRegCode
 
           ' Only the first five event counts get columns; cells past NumECnts stay empty.
           Dim NC As Integer = SpecialFunctions.IMin(.NumECnts, 5)
-          Dim Temp1, Temp2 As String
+          Dim UpperHeading, LowerHeading As String
           Select Case NC
             Case 0
-              Temp1 = "" : Temp2 = ""
+              UpperHeading = "" : LowerHeading = ""
             Case 1
-              Temp1 = StringTable.ReadString(1113548) : Temp2 = StringTable.ReadString(1113581)
+              UpperHeading = StringTable.ReadString(1113548) : LowerHeading = StringTable.ReadString(1113581)
             Case 2
-              Temp1 = StringTable.ReadString(1113598) & CStr(NC) & StringTable.ReadString(1113625) : Temp2 = StringTable.ReadString(946739) & CStr(NC) & StringTable.ReadString(1113660)
+              UpperHeading = StringTable.ReadString(1113598) & CStr(NC) & StringTable.ReadString(1113625) : LowerHeading = StringTable.ReadString(946739) & CStr(NC) & StringTable.ReadString(1113660)
             Case Else
-              Temp1 = "" : Temp2 = StringTable.ReadString(946739) & CStr(NC) & StringTable.ReadString(1113679)
+              UpperHeading = "" : LowerHeading = StringTable.ReadString(946739) & CStr(NC) & StringTable.ReadString(1113679)
           End Select
-          AutoReportModule.Invoke("", 0, StringTable.ReadString(181901), 0, Temp1, 0, ReportBuffer)
-          AutoReportModule.Invoke("", 0, StringTable.ReadString(659499), 0, Temp2, 0, ReportBuffer)
+          AutoReportModule.Invoke("", 0, StringTable.ReadString(181901), 0, UpperHeading, 0, ReportBuffer)
+          AutoReportModule.Invoke("", 0, StringTable.ReadString(659499), 0, LowerHeading, 0, ReportBuffer)
           ReDim ReportCells(5)
           For j = 1 To 5
             If j <= .NumECnts Then

@@ -61,7 +61,7 @@ Partial Public NotInheritable Class MichaelisMenten
     End Sub
 
     Private Sub ParseBoundsFromPanel(ByRef J As Integer, ByRef CFT As RegressionModule.CFitType, ByRef BoundPtr As Integer, ByRef OptionPtr As Integer, ByRef LowerPtr As Integer, ByRef StartPtr As Integer, ByRef UpperPtr As Integer, ByRef PanelPointer() As Reporting2.PanelObjType)
-        Dim Temp1, Temp2, Temp3 As String
+        Dim LowerText, StartText, UpperText As String
 
         With CFT.Bound(J)
             If J = 1 Then
@@ -70,39 +70,39 @@ Partial Public NotInheritable Class MichaelisMenten
                 .Parm = StringTable.ReadString(2942)
             End If
             .Parm0 = Trim$(PanelPointer(BoundPtr).V(0))
-            Temp1 = ""
-            Temp2 = ""
-            Temp3 = ""
+            LowerText = ""
+            StartText = ""
+            UpperText = ""
             ' When the option value is 0, the panel's lower, start and upper entries are ignored,
             ' so the bounds become -1e9 and +1e9 and no starting value is flagged.
             If (PanelPointer(OptionPtr).V(0) = 0) Then
-                Temp1 = StringTable.ReadString(951252)
-                Temp2 = StringTable.ReadString(244240)
-                Temp3 = StringTable.ReadString(2942)
+                LowerText = StringTable.ReadString(951252)
+                StartText = StringTable.ReadString(244240)
+                UpperText = StringTable.ReadString(2942)
             Else
-                Temp1 = UCase$(Trim$(PanelPointer(LowerPtr).V(0)))
-                Temp2 = UCase$(Trim$(PanelPointer(StartPtr).V(0)))
-                Temp3 = UCase$(Trim$(PanelPointer(UpperPtr).V(0)))
+                LowerText = UCase$(Trim$(PanelPointer(LowerPtr).V(0)))
+                StartText = UCase$(Trim$(PanelPointer(StartPtr).V(0)))
+                UpperText = UCase$(Trim$(PanelPointer(UpperPtr).V(0)))
             End If
 
             '   LowerBound
-            If Temp1 = StringTable.ReadString(951252) Then
+            If LowerText = StringTable.ReadString(951252) Then
                 ' The two keyword strings become sentinel bounds of -1e9 and +1e9, and any other
                 ' text is parsed as a number.
                 .Lower = -1000000000.0#
-            ElseIf Temp1 = StringTable.ReadString(2942) Then
+            ElseIf LowerText = StringTable.ReadString(2942) Then
                 .Lower = 1000000000.0#
             Else
-                .Lower = SpecialFunctions.ParseDouble(Temp1)
+                .Lower = SpecialFunctions.ParseDouble(LowerText)
             End If
 
             '   UpperBound
-            If Temp3 = StringTable.ReadString(951252) Then
+            If UpperText = StringTable.ReadString(951252) Then
                 .Upper = -1000000000.0#
-            ElseIf Temp3 = StringTable.ReadString(2942) Then
+            ElseIf UpperText = StringTable.ReadString(2942) Then
                 .Upper = 1000000000.0#
             Else
-                .Upper = SpecialFunctions.ParseDouble(Temp3)
+                .Upper = SpecialFunctions.ParseDouble(UpperText)
             End If
             '   Check case of Lower and Upper equal
             If .Lower = .Upper Then
@@ -117,11 +117,11 @@ Partial Public NotInheritable Class MichaelisMenten
                 SpecialFunctions.Swap(.Upper, .Lower)
             End If
             '   Get Starting Value
-            If Trim$(Temp2) = StringTable.ReadString(244240) Then
+            If Trim$(StartText) = StringTable.ReadString(244240) Then
                 .Start = 0.0#
                 .StartFlag = 0
             Else
-                .Start = SpecialFunctions.ParseDouble(Temp2)
+                .Start = SpecialFunctions.ParseDouble(StartText)
                 .StartFlag = 1
                 ' An out-of-range start moves to the midpoint, so bounds 0 and 10 with a start of
                 ' 20 give 5. StartFlag stays 1.

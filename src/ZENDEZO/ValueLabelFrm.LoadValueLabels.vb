@@ -91,7 +91,7 @@ End Sub
  Private Sub CollectMatchingNames(ByVal TextToFind As String, ByRef Count As Integer, ByRef FoundValues() As String)
 
 Dim k As Integer
-Dim Temp2 As String
+Dim NamePart As String
 Dim Valueinfo As AppEnums.VarInfoType
 
 ' Does nothing when FirstRowIndex is below 1.
@@ -106,11 +106,11 @@ For k = 1 To GlobalSettings.FirstRowIndex
 
             ' Drops the five-character "NAME:" prefix and at most one trailing space before
             ' comparing.
-            Temp2 = VB.Right(Valueinfo.ValueLabel, Len(Valueinfo.ValueLabel) - 5)
-            If (VB.Right(Temp2, 1) = " ") Then
-                Temp2 = VB.Left(Temp2, Len(Temp2) - 1)
+            NamePart = VB.Right(Valueinfo.ValueLabel, Len(Valueinfo.ValueLabel) - 5)
+            If (VB.Right(NamePart, 1) = " ") Then
+                NamePart = VB.Left(NamePart, Len(NamePart) - 1)
             End If
-            If (UCase(Temp2) = UCase(TextToFind)) Then
+            If (UCase(NamePart) = UCase(TextToFind)) Then
 
                 Count = Count + 1
                 ReDim Preserve FoundValues(Count)

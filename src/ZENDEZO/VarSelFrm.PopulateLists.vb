@@ -6,8 +6,8 @@ Partial Public NotInheritable Class VarSelFrm
     Inherits System.Windows.Forms.Form
 
     Private Sub PopulateLists()
-        Dim Temp1(0) As String
-        Dim Temp2(0) As String
+        Dim SpecEntries(0) As String
+        Dim RangeEnds(0) As String
         Dim I As Integer
         Dim J As Integer
         Dim K As Integer
@@ -43,17 +43,17 @@ Partial Public NotInheritable Class VarSelFrm
                     FilterString = Replace(FilterString, StringTable.ReadString(78222), Values.PrimaryText)
                     FilterString = ListSamples.ReplaceUntilStable(FilterString, StringTable.ReadString(493436), Values.SecondaryText)
                     If InStr(FilterString, Values.PrimaryText) > 0 Then
-                        I = SeriesModule.SplitByAnyChar(FilterString, Values.PrimaryText, Temp1)
+                        I = SeriesModule.SplitByAnyChar(FilterString, Values.PrimaryText, SpecEntries)
                     Else
-                        I = SeriesModule.SplitOnSpaces(FilterString, Temp1)
+                        I = SeriesModule.SplitOnSpaces(FilterString, SpecEntries)
                     End If
                     ReDim _entryIndexes(I)
                     ReDim _columnHeaders(I)
                     _entryCount = 0
                     For J = 1 To I
-                        K = InStr(Temp1(J), StringTable.ReadString(37525))
+                        K = InStr(SpecEntries(J), StringTable.ReadString(37525))
                         If K > 0 Then
-                            SelectionString = Strings.Left(Temp1(J), K - 1)
+                            SelectionString = Strings.Left(SpecEntries(J), K - 1)
                             _entryCount = _entryCount + 1
                             If IsNumeric(SelectionString) Then
                                 _entryIndexes(_entryCount) = CInt(SelectionString)
@@ -68,16 +68,16 @@ Partial Public NotInheritable Class VarSelFrm
                             ' The header keeps the marker character itself. For a 6-character
                             ' entry with the marker at K = 3, Right takes 6 - 3 + 1 = 4
                             ' characters, starting at the marker.
-                            _columnHeaders(_entryCount) = Strings.Right(Temp1(J), Temp1(J).Length - K + 1)
+                            _columnHeaders(_entryCount) = Strings.Right(SpecEntries(J), SpecEntries(J).Length - K + 1)
                             ' The entry is cut back to the text before the marker, so the loop
                             ' below parses only the variable part of each entry.
-                            Temp1(J) = SelectionString
+                            SpecEntries(J) = SelectionString
                         End If
                     Next J
                 Else
                     FilterString = Replace(FilterString, StringTable.ReadString(37484), Values.PrimaryText)
                     FilterString = Replace(FilterString, StringTable.ReadString(78222), Values.PrimaryText)
-                    I = SeriesModule.NormalizeAndSplit(FilterString, Temp1)
+                    I = SeriesModule.NormalizeAndSplit(FilterString, SpecEntries)
                     ' No headers are kept, so BuildResult later builds the plain range form.
                     _entryCount = 0
                 End If
@@ -86,32 +86,32 @@ Partial Public NotInheritable Class VarSelFrm
                 SecondaryListBox.BeginUpdate()
                 SelectionListBox.BeginUpdate()
                 For L = 1 To I
-                    FilterString = Trim(Temp1(L))
+                    FilterString = Trim(SpecEntries(L))
                     If FilterString <> "" Then
-                        J = SeriesModule.SplitByAnyChar(FilterString, StringTable.ReadString(493439), Temp2)
+                        J = SeriesModule.SplitByAnyChar(FilterString, StringTable.ReadString(493439), RangeEnds)
                         Select Case J
                             Case 1
-                                If IsNumeric(Temp2(1)) Then
-                                    B = CInt(Temp2(1))
+                                If IsNumeric(RangeEnds(1)) Then
+                                    B = CInt(RangeEnds(1))
                                 Else
                                     B = ColumnTotal
-                                    SeriesModule.FindTrimmedIndexOf(ColumnNames, B, UCase(Temp2(1)))
+                                    SeriesModule.FindTrimmedIndexOf(ColumnNames, B, UCase(RangeEnds(1)))
                                     B = B + 1
                                 End If
                                 E = 0
                             Case 2
-                                If IsNumeric(Temp2(1)) Then
-                                    B = CInt(Temp2(1))
+                                If IsNumeric(RangeEnds(1)) Then
+                                    B = CInt(RangeEnds(1))
                                 Else
                                     B = ColumnTotal
-                                    SeriesModule.FindTrimmedIndexOf(ColumnNames, B, UCase(Temp2(1)))
+                                    SeriesModule.FindTrimmedIndexOf(ColumnNames, B, UCase(RangeEnds(1)))
                                     B = B + 1
                                 End If
-                                If IsNumeric(Temp2(2)) Then
-                                    E = CInt(Temp2(2))
+                                If IsNumeric(RangeEnds(2)) Then
+                                    E = CInt(RangeEnds(2))
                                 Else
                                     E = ColumnTotal
-                                    SeriesModule.FindTrimmedIndexOf(ColumnNames, E, UCase(Temp2(2)))
+                                    SeriesModule.FindTrimmedIndexOf(ColumnNames, E, UCase(RangeEnds(2)))
                                     E = E + 1
                                 End If
                             ' An entry that splits into more than two parts gets B = 0, so it adds
@@ -168,37 +168,37 @@ Partial Public NotInheritable Class VarSelFrm
     Private Sub BuildResult()
         Dim NumSel As Integer
         Dim I As Integer
-        Dim Temp(0) As Integer
+        Dim ColumnNumbers(0) As Integer
         _isAddingVars = True
         If _isPreviewOpen Then
             _isCancelled = True
         End If
-        Dim tmp As String
+        Dim ListItem As String
         If IsInitialized Then
             NumSel = SecondaryListBox.Items.Count
-            ReDim Temp(NumSel)
-            For Each tmp In SecondaryListBox.Items
+            ReDim ColumnNumbers(NumSel)
+            For Each ListItem In SecondaryListBox.Items
                 ' IndexOf is one higher than the column number, because ItemKeys is used from
                 ' index 1. Only slots 0 to NumSel - 1 are filled.
-                Temp(I) = Array.IndexOf(ItemKeys, tmp) - 1
+                ColumnNumbers(I) = Array.IndexOf(ItemKeys, ListItem) - 1
                 I = I + 1
             Next
         Else
             ' In single-item mode with nothing shown, NumSel stays 0.
             If LastDisplayedItem <> "" Then
                 NumSel = 1
-                ReDim Temp(NumSel)
-                Temp(0) = Array.IndexOf(ItemKeys, LastDisplayedItem) - 1
+                ReDim ColumnNumbers(NumSel)
+                ColumnNumbers(0) = Array.IndexOf(ItemKeys, LastDisplayedItem) - 1
             End If
         End If
         ' Header text is passed on only when the parsed spec carried entries with the marker.
         ' Otherwise the plain range form is built.
         If _entryCount = 0 Then
             ' Zero values are requested only for selections of at most 1000 items.
-            SelectionSpec = ListSamples.BuildRangeText(NumSel, CleanNames, Temp,
+            SelectionSpec = ListSamples.BuildRangeText(NumSel, CleanNames, ColumnNumbers,
           _allowCheckAll, NumSel <= 1000 AndAlso GlobalSettings.ShowZeroValues)
         Else
-            SelectionSpec = ListSamples.BuildMappedRangeText(NumSel, CleanNames, Temp, _allowCheckAll, _entryCount, _entryIndexes, _columnHeaders, NumSel <= 1000 AndAlso GlobalSettings.ShowZeroValues)
+            SelectionSpec = ListSamples.BuildMappedRangeText(NumSel, CleanNames, ColumnNumbers, _allowCheckAll, _entryCount, _entryIndexes, _columnHeaders, NumSel <= 1000 AndAlso GlobalSettings.ShowZeroValues)
         End If
         _isAddingVars = False
     End Sub
