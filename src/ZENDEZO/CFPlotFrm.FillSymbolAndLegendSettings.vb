@@ -191,9 +191,9 @@ Partial Public NotInheritable Class CFPlotFrm
     End Sub
 
     Private Sub LoadLabelSettings(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ' The array holds _zoomLevel entries but indices 0 to 7 are filled below, so _zoomLevel
-        ' must be at least 8 here. GNum must also not exceed _zoomLevel.
-        Dim GRef(_zoomLevel - 1) As String
+        ' The array holds _labelCount entries but indices 0 to 7 are filled below, so _labelCount
+        ' must be at least 8 here. GNum must also not exceed _labelCount.
+        Dim GRef(_labelCount - 1) As String
         Dim GNum As Integer
         Dim Visible As Boolean
         GRef(0) = Chr(9) + Chr(9)

@@ -18,7 +18,7 @@ Partial Public NotInheritable Class CFPlotFrm
     Private _selectedTabButton As New RenlevoControls.ButtonOrange
 
     Dim _dialogMode As Integer = 61
-    Dim _zoomLevel As Integer = 17         'indicates number variables allowed  'REV22.0.2
+    Dim _labelCount As Integer = 17         'indicates number variables allowed  'REV22.0.2
     Dim _rowCount As Integer = 100         'REV22.0.2
     Dim _columnCount As Integer = 1
     Dim _selectedIndex As Integer = 0
@@ -32,15 +32,15 @@ Partial Public NotInheritable Class CFPlotFrm
 
     Dim _initialized As Boolean = False
     ''' <summary>
-    ''' VB array bounds are upper bounds, so this holds _zoomLevel + 1 = 18 labels, indexes 0 to 17,
-    ''' sized when the field is set; changing _zoomLevel later does not resize it.
+    ''' VB array bounds are upper bounds, so this holds _labelCount + 1 = 18 labels, indexes 0 to 17,
+    ''' sized when the field is set; changing _labelCount later does not resize it.
     ''' </summary>
-    Dim _labelTexts() As String = New String(_zoomLevel) {}
+    Dim _labelTexts() As String = New String(_labelCount) {}
 
     ''' <summary>
     ''' Sized the same way as _labelTexts, one group id per label slot.
     ''' </summary>
-    Dim _groupIds() As Integer = New Integer(_zoomLevel) {}
+    Dim _groupIds() As Integer = New Integer(_labelCount) {}
     Dim _isUpdating As Boolean = False
     Dim _isRefreshing As Boolean = False
     Dim _isLoading As Integer = 1

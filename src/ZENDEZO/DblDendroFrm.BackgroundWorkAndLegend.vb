@@ -26,10 +26,10 @@ Partial Public NotInheritable Class DblDendroFrm
 
 	Private Sub InitializeLabelTexts()
 
-		_zoomLevel = 18
+		_labelCount = 18
 		' Both caption arrays run 0..18 and slot 0 is never set. The index comes from the number
 		' parsed out of each control's name, so a name number above 18 throws.
-		ReDim _columnNames(_zoomLevel)
+		ReDim _columnNames(_labelCount)
 
 		_columnNames(1) = StringTable.ReadString(16507)
 		_columnNames(2) = StringTable.ReadString(155440)
@@ -50,7 +50,7 @@ Partial Public NotInheritable Class DblDendroFrm
 		_columnNames(17) = StringTable.ReadString(6839)
 		_columnNames(18) = ""
 
-		ReDim _legendLabelsList(_zoomLevel)
+		ReDim _legendLabelsList(_labelCount)
 
 		_legendLabelsList(1) = StringTable.ReadString(16507)
 		_legendLabelsList(2) = StringTable.ReadString(155440)

@@ -876,7 +876,7 @@ Partial Public NotInheritable Class DblDendroFrm
    ''' Length.
    ''' </summary>
    Private _columnNames() As String
-   Private _zoomLevel As Integer
+   Private _labelCount As Integer
    ''' <summary>
    ''' A String field starts as Nothing. String.IsNullOrEmpty covers both the unset and the blank
    ''' case, while calling a member such as Length on the unset value throws.
