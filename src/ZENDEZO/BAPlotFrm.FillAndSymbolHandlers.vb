@@ -15,87 +15,87 @@ Partial Public NotInheritable Class BAPlotFrm
         Dim Index As Integer
         Select Case CurrentControl.Name
             Case Line45ColorBtn.Name
-                ' Each case stores its own number in _plotWidth before the dialog opens; keep the
+                ' Each case stores its own number in _ghostAction before the dialog opens; keep the
                 ' numbers distinct when adding buttons.
-                _plotWidth = 300
+                _ghostAction = 300
                 AxisHelper.ShowLineStyleDialog(Line45CheckBox.Text + StringTable.ReadString(55239), Line45ColorBtn, _plot.Line45.Line, _plot.Line45.LineAddEnds, _formTypeIndex)
 
 
             Case BoxXLineColorBtn.Name
-                _plotWidth = 301
+                _ghostAction = 301
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55254), BoxXLineColorBtn, _plot.Axis(0).Line, _plot.Axis(0).LineAddEnds, _formTypeIndex)
 
 
             Case AxisY1LineColorBtn.Name
-                _plotWidth = 302
+                _ghostAction = 302
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55297), AxisY1LineColorBtn, _plot.Axis(1).Line, _plot.Axis(1).LineAddEnds, _formTypeIndex)
 
             Case AxisY1RtLineColorBtn.Name
-                _plotWidth = 303
+                _ghostAction = 303
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55342), AxisY1RtLineColorBtn, _plot.Axis(2).Line, _plot.Axis(2).LineAddEnds, _formTypeIndex)
 
             Case AxisY2LineColorBtn.Name
-                _plotWidth = 304
+                _ghostAction = 304
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55383), AxisY2LineColorBtn, _plot.Axis(3).Line, _plot.Axis(3).LineAddEnds, _formTypeIndex)
 
             Case GridXMajorLineColorBtn.Name
-                _plotWidth = 305
+                _ghostAction = 305
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55430), GridXMajorLineColorBtn, _plot.Axis(0).GridMajor.Line, _plot.Axis(0).GridMajor.LineAddEnds, _formTypeIndex)
                 ' The X minor and major grids share one style, so after the dialog Axis(1) gets a
                 ' clone of Axis(0)'s line rather than the same reference.
                 _plot.Axis(1).GridMajor.Line = CType(_plot.Axis(0).GridMajor.Line.Clone, LegendStructures.LineGroupsStructure)
 
             Case GridXMinorLineColorBtn.Name
-                _plotWidth = 306
+                _ghostAction = 306
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55499), GridXMinorLineColorBtn, _plot.Axis(0).GridMinor.Line, _plot.Axis(0).GridMinor.LineAddEnds, _formTypeIndex)
                 _plot.Axis(1).GridMinor.Line = CType(_plot.Axis(0).GridMinor.Line.Clone, LegendStructures.LineGroupsStructure)
 
             Case GridY2MajorLineColorBtn.Name
-                _plotWidth = 309
+                _ghostAction = 309
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55568), GridY2MajorLineColorBtn, _plot.GridLine1(1).Line, _plot.GridLine1(1).LineAddEnds, _formTypeIndex)
 
             Case GridY2MinorLineColorBtn.Name
-                _plotWidth = 310
+                _ghostAction = 310
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55635), GridY2MinorLineColorBtn, _plot.GridLine2(1).Line, _plot.GridLine2(1).LineAddEnds, _formTypeIndex)
 
             Case GridY1MajorLineColorBtn.Name
-                _plotWidth = 307
+                _ghostAction = 307
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55702), GridY1MajorLineColorBtn, _plot.Axis(3).GridMajor.Line, _plot.Axis(3).GridMajor.LineAddEnds, _formTypeIndex)
                 ' The Y1 grids are edited on Axis(3) and then copied to Axis(2), the reverse of
                 ' the X case above.
                 _plot.Axis(2).GridMajor.Line = CType(_plot.Axis(3).GridMajor.Line.Clone, LegendStructures.LineGroupsStructure)
 
             Case GridY1MinorLineColorBtn.Name
-                _plotWidth = 308
+                _ghostAction = 308
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55771), GridY1MinorLineColorBtn, _plot.Axis(3).GridMinor.Line, _plot.Axis(3).GridMinor.LineAddEnds, _formTypeIndex)
                 _plot.Axis(2).GridMinor.Line = CType(_plot.Axis(3).GridMinor.Line.Clone, LegendStructures.LineGroupsStructure)
 
             Case GridY3MajorLineColorBtn.Name
-                _plotWidth = 311
+                _ghostAction = 311
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55568), GridY3MajorLineColorBtn, _plot.GridLine1(0).Line, _plot.GridLine1(0).LineAddEnds, _formTypeIndex)
 
             Case GridY3MinorLineColorBtn.Name
-                _plotWidth = 312
+                _ghostAction = 312
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55840), GridY3MinorLineColorBtn, _plot.GridLine2(0).Line, _plot.GridLine2(0).LineAddEnds, _formTypeIndex)
 
 
             Case BgLineColorBtn.Name
-                _plotWidth = 329
+                _ghostAction = 329
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55907), BgLineColorBtn, _plot.PD.BackgroundFrame, _plot.PD.BackgroundFrameAddEnds, _formTypeIndex)
 
             Case LegendLineColorBtn.Name
-                _plotWidth = 319
+                _ghostAction = 319
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55964), LegendLineColorBtn, _plot.Legend.Frame, _plot.Legend.FrameAddEnds, _formTypeIndex)
 
             Case LineLineColorBtn.Name
                 ' LineComboBox is zero-based but _plot.Line is used from 1, so SelectedIndex 0
                 ' edits Line(1); with no selection SelectedIndex is -1 and Index becomes 0.
                 Index = LineComboBox.SelectedIndex + 1
-                _plotWidth = 320
+                _ghostAction = 320
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(56013) + Index.ToString + StringTable.ReadString(55239), LineLineColorBtn, _plot.Line(Index).Line, _plot.Line(Index).LineAddEnds, _formTypeIndex)
 
             Case SunLineColorBtn.Name
-                _plotWidth = 328
+                _ghostAction = 328
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(56044), SunLineColorBtn, _plot.Sun.Line, _plot.Sun.LineAddEnds, _formTypeIndex)
         End Select
         ' The redraw runs after every click, even when no case matched or the dialog made no
@@ -147,21 +147,21 @@ Partial Public NotInheritable Class BAPlotFrm
         Dim CurrentControl As RenlevoControls.SplitButton = sender
         Select Case CurrentControl.Name
             Case BgFillBtn.Name
-                _plotWidth = 44
+                _ghostAction = 44
                 PlotRenderer3.EditFill(BgFillBtn, _plot.PD.BackgroundFill, _formTypeIndex)
 
             Case LineFillBtn.Name
-                _plotWidth = 45
+                _ghostAction = 45
                 PlotRenderer3.EditFill(LineFillBtn, _plot.PD.InteriorFill, _formTypeIndex)
 
 
             Case LegendFillBtn.Name
-                _plotWidth = 43
+                _ghostAction = 43
                 PlotRenderer3.EditFill(LegendFillBtn, _plot.Legend.Fill, _formTypeIndex)
 
 
             Case Line45FillBtn.Name
-                _plotWidth = 50
+                _ghostAction = 50
                 PlotRenderer3.EditFill(Line45FillBtn, _plot.Line45Fill, _formTypeIndex)
 
 
@@ -206,9 +206,9 @@ Partial Public NotInheritable Class BAPlotFrm
         Select Case CurrentControl.Name
             Case SymbolBtn.Name
                 Index = SymbolCharacterDrop.SelectedIndex + 1
-                _plotWidth = 46
+                _ghostAction = 46
                 ' _plotCounterA keeps the number of the symbol group under edit alongside the
-                ' _plotWidth code.
+                ' _ghostAction code.
                 _plotCounterA = Index
                 ' The dialog title ends with the one-based group number, so SelectedIndex 0 shows
                 ' as 1.

@@ -5,7 +5,7 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class BAPlotFrm
 	Inherits System.Windows.Forms.Form
 	''' <summary>
-	''' Restores one plot element from its stored working copy, then redraws. _plotWidth picks the
+	''' Restores one plot element from its stored working copy, then redraws. _ghostAction picks the
 	''' element. Several codes reach the same target: 101-108 match 1-8, 109-112 match 14-17,
 	''' 113-116 match 10-13, and 117/118 match 9/34. Keep each pair pointing at the same member when
 	''' either one changes.
@@ -14,7 +14,7 @@ Partial Public NotInheritable Class BAPlotFrm
 		' gi is only set in the group-label branches (20/21 and 35/36). It is read right after it
 		' is set and nowhere else.
 		Dim gi As Integer
-		Select Case _plotWidth
+		Select Case _ghostAction
 			Case 1
                 _plot.Labs.Title1(2) = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
 			Case 2
@@ -483,7 +483,7 @@ Partial Public NotInheritable Class BAPlotFrm
 			Case 653
                 _plot.UpperCIFill = CType(_fillGroups.Clone(), LegendStructures.FillGroupsStructure)
 		End Select
-		' This runs for every _plotWidth, including values with no matching case. An unknown code
+		' This runs for every _ghostAction, including values with no matching case. An unknown code
 		' restores nothing but still starts a redraw.
 		StartBackgroundRender()
 	End Sub

@@ -940,7 +940,7 @@ Public NotInheritable Partial Class BAPlotFrm
     ''' therefore cannot tell "never set" apart from "first item selected".
     ''' </summary>
     Dim _selectedTabIndex As Integer
-    Dim _plotWidth As Integer
+    Dim _ghostAction As Integer
 
     ''' <summary>
     ''' Arrays declared with empty parentheses are Nothing until assigned or ReDim'd. Reading

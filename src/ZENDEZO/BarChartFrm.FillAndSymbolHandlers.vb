@@ -13,73 +13,73 @@ Partial Public NotInheritable Class BarChartFrm
 		Dim SB As SplitButton = DirectCast(sender, SplitButton)
 		Select Case SB.Name
 			Case Me.cmdYEndSymbolLine.Name
-				_pendingChangeCount = 301
+				_ghostAction = 301
 				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55254), Me.cmdYEndSymbolLine, Chart.Axis(0).Line, Chart.Axis(0).LineAddEnds, FormType)
 			Case Me.cmdXEndSymbolLine.Name
-				_pendingChangeCount = 302
+				_ghostAction = 302
 				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55297), Me.cmdXEndSymbolLine, Chart.Axis(1).Line, Chart.Axis(1).LineAddEnds, FormType)
 			Case Me.cmdY2EndSymbolLine.Name
-				_pendingChangeCount = 303
+				_ghostAction = 303
 				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55342), Me.cmdY2EndSymbolLine, Chart.Axis(2).Line, Chart.Axis(2).LineAddEnds, FormType)
 			Case Me.cmdX2EndSymbolLine.Name
-				_pendingChangeCount = 304
+				_ghostAction = 304
 				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55383), Me.cmdX2EndSymbolLine, Chart.Axis(3).Line, Chart.Axis(3).LineAddEnds, FormType)
 			Case Me.cmdConnectLine.Name
-				_pendingChangeCount = 573
+				_ghostAction = 573
 				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88694), Me.cmdConnectLine, Chart.BarS.ConnectBetweenMeans.Line, Chart.BarS.ConnectBetweenMeans.LineAddEnds, FormType)
 				'*******************************************************************
 			Case Me.cmdYmajorline.Name
-				_pendingChangeCount = 305
+				_ghostAction = 305
 				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88771), Me.cmdYmajorline, Chart.Axis(0).GridMajor.Line, Chart.Axis(0).GridMajor.LineAddEnds, FormType)
 				' Only axis 0 is edited through this button, and axis 1 takes a clone of its major
 				' grid style, so both axes draw the same major grid.
 				Chart.Axis(1).GridMajor.Line = CType(Chart.Axis(0).GridMajor.Line.Clone(), LegendStructures.LineGroupsStructure)
 			Case Me.cmdYminorline.Name
-				_pendingChangeCount = 306
+				_ghostAction = 306
 				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88852), Me.cmdYminorline, Chart.Axis(0).GridMinor.Line, Chart.Axis(0).GridMinor.LineAddEnds, FormType)
 				' Axis 1 takes a clone of the minor grid style from axis 0, keeping the pair
 				' matched.
 				Chart.Axis(1).GridMinor.Line = CType(Chart.Axis(0).GridMinor.Line.Clone(), LegendStructures.LineGroupsStructure)
 			Case Me.cmdXmajorline.Name
-				_pendingChangeCount = 307
+				_ghostAction = 307
 				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88933), Me.cmdXmajorline, Chart.Axis(3).GridMajor.Line, Chart.Axis(3).GridMajor.LineAddEnds, FormType)
 				' This pairing is reversed: axis 3 is edited and axis 2 takes the clone.
 				Chart.Axis(2).GridMajor.Line = CType(Chart.Axis(3).GridMajor.Line.Clone(), LegendStructures.LineGroupsStructure)
 			Case Me.cmdXminorline.Name
-				_pendingChangeCount = 308
+				_ghostAction = 308
 				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88990), Me.cmdXminorline, Chart.Axis(3).GridMinor.Line, Chart.Axis(3).GridMinor.LineAddEnds, FormType)
 				' Axis 2 takes a clone of the minor grid style from axis 3, as for the major grid.
 				Chart.Axis(2).GridMinor.Line = CType(Chart.Axis(3).GridMinor.Line.Clone(), LegendStructures.LineGroupsStructure)
 
 
 			Case Me.cmdBarExtendLine.Name
-				_pendingChangeCount = 333
+				_ghostAction = 333
 				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89075), Me.cmdBarExtendLine, Chart.BarExtendLine.Line, Chart.BarExtendLine.LineAddEnds, FormType)
 
 			Case Me.cmdOrd1.Name
-				_pendingChangeCount = 309
+				_ghostAction = 309
 				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89132), Me.cmdOrd1, Chart.GridLine1(1).Line, Chart.GridLine1(1).LineAddEnds, FormType)
 			Case Me.cmdOrd2.Name
-				_pendingChangeCount = 310
+				_ghostAction = 310
 				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89211), Me.cmdOrd2, Chart.GridLine2(1).Line, Chart.GridLine2(1).LineAddEnds, FormType)
 			Case Me.cmdAbs1.Name
-				_pendingChangeCount = 311
+				_ghostAction = 311
 				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89132), Me.cmdAbs1, Chart.GridLine1(0).Line, Chart.GridLine1(0).LineAddEnds, FormType)
 			Case Me.cmdAbs2.Name
-				_pendingChangeCount = 312
+				_ghostAction = 312
 				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89290), Me.cmdAbs2, Chart.GridLine2(0).Line, Chart.GridLine2(0).LineAddEnds, FormType)
 				'*********************************
 			Case Me.cmdBackgrondFrameLine.Name
-				_pendingChangeCount = 329
+				_ghostAction = 329
 				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55907), Me.cmdBackgrondFrameLine, Chart.PlotData.BackgroundFrame, Chart.PlotData.BackgroundFrameAddEnds, FormType)
 			Case Me.cmdlegendline.Name
-				_pendingChangeCount = 319
+				_ghostAction = 319
 				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55964), Me.cmdlegendline, Chart.Legend.Frame, Chart.Legend.FrameAddEnds, FormType)
 			Case Me.cmdLine.Name
 				' The combo is zero-based and Chart.Line is indexed from one, so the first entry,
 				' SelectedIndex 0, edits Chart.Line(1).
 				Dim Index As Integer = Me.cboLine.SelectedIndex + 1
-				_pendingChangeCount = 320
+				_ghostAction = 320
 				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(56013) & Index.ToString & StringTable.ReadString(55239), Me.cmdLine, Chart.Line(Index).Line, Chart.Line(Index).LineAddEnds, FormType)
 		End Select
 		' Runs even when no case matched, so every click through this handler redraws.
@@ -112,13 +112,13 @@ Partial Public NotInheritable Class BarChartFrm
 		Dim ThisSplitButton As SplitButton = DirectCast(sender, SplitButton)
 		Select Case ThisSplitButton.Name
 			Case Me.cmdPlotAreaColor.Name
-				_pendingChangeCount = 44
+				_ghostAction = 44
 				Call PlotRenderer3.EditFill(Me.cmdPlotAreaColor, Chart.PlotData.BackgroundFill, FormType)
 			Case Me.cmdBackgroundColor.Name
-				_pendingChangeCount = 45
+				_ghostAction = 45
 				Call PlotRenderer3.EditFill(Me.cmdBackgroundColor, Chart.PlotData.InteriorFill, FormType)
 			Case Me.cmdlegendcolor.Name
-				_pendingChangeCount = 43
+				_ghostAction = 43
 				Call PlotRenderer3.EditFill(Me.cmdlegendcolor, Chart.Legend.Fill, FormType)
 		End Select
 		Call Me.StartRedraw()
@@ -151,7 +151,7 @@ Partial Public NotInheritable Class BarChartFrm
 		Select Case ThisSplitButton.Name
 			Case Me.cmdExtraSymbolImage.Name
 				ThisIndex = Me.cmdExtraSymbolSize.SelectedIndex + 1
-				_pendingChangeCount = 46
+				_ghostAction = 46
 				_rowIndexA = ThisIndex
 				Call PlotRenderer3.EditSymbol(Chart.ExtraSymbols.Group(ThisIndex), StringTable.ReadString(56079) + ThisIndex.ToString, FormType)
 				' Redrawn after the editor returns so the button image reflects the edited group.
@@ -165,7 +165,7 @@ Partial Public NotInheritable Class BarChartFrm
 				Else
 					Trace = StringTable.ReadString(89408) + T.ToString
 				End If
-				_pendingChangeCount = 47
+				_ghostAction = 47
 				_rowIndexA = T
 		End Select
 		Call Me.StartRedraw()

@@ -9,7 +9,7 @@ Partial Public NotInheritable Class BarChartFrm
     Inherits Form
 
     ''' <summary>
-    ''' Writes the held copy of the element picked by _pendingChangeCount back into Chart, then
+    ''' Writes the held copy of the element picked by _ghostAction back into Chart, then
     ''' redraws. A value with no Case writes nothing, but the chart is still redrawn.
     ''' </summary>
     Public Sub GhostReset()
@@ -17,7 +17,7 @@ Partial Public NotInheritable Class BarChartFrm
         ' Several codes write the same target. For example, 1 to 8 and 101 to 108 both reach the
         ' Title1/Title2 slots, and 9 and 117 both reach Legend.Label. Any change to one code's
         ' target should be checked against its twin.
-        Select Case _pendingChangeCount
+        Select Case _ghostAction
 
             ' The title codes go through slot indexes 2, 3, 0, 1 in that order. They do not go 0
             ' to 3.

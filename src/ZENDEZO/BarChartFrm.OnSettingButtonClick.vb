@@ -26,35 +26,35 @@ Partial Public NotInheritable Class BarChartFrm
 
             Select Case buttonName
                 Case Button9.Name
-                    ' Each editing branch stores its own code in _pendingChangeCount before its
+                    ' Each editing branch stores its own code in _ghostAction before its
                     ' editor opens. The codes are not in button order, so look up the case rather
                     ' than inferring one. The add, remove and reorder branches leave the value
                     ' unchanged.
-                    _pendingChangeCount = 101
+                    _ghostAction = 101
                     AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47473), Chart.Labs.Title1(2), FormType)
                 Case Button11.Name
-                    _pendingChangeCount = 102
+                    _ghostAction = 102
                     AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47510), Chart.Labs.Title2(2), FormType)
                 Case Button10.Name
-                    _pendingChangeCount = 103
+                    _ghostAction = 103
                     AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47547), Chart.Labs.Title1(3), FormType)
                 Case Button8.Name
-                    _pendingChangeCount = 104
+                    _ghostAction = 104
                     AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47590), Chart.Labs.Title2(3), FormType)
                 Case ButtonSlot6.Name
-                    _pendingChangeCount = 105
+                    _ghostAction = 105
                     AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47633), Chart.Labs.Title1(0), FormType)
                 Case ButtonSlot4.Name
-                    _pendingChangeCount = 106
+                    _ghostAction = 106
                     AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47672), Chart.Labs.Title2(0), FormType)
                 Case ButtonSlot2.Name
-                    _pendingChangeCount = 107
+                    _ghostAction = 107
                     AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47711), Chart.Labs.Title1(1), FormType)
                 Case Button17.Name
-                    _pendingChangeCount = 108
+                    _ghostAction = 108
                     AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47752), Chart.Labs.Title2(1), FormType)
                 Case Button7.Name
-                    _pendingChangeCount = 109
+                    _ghostAction = 109
                     ' Axes 0 and 1 take position code 12 when Orientation is 0 and 10 otherwise.
                     ' Axes 2 and 3 use the opposite pairing, so the code follows the orientation
                     ' rather than the axis number.
@@ -65,7 +65,7 @@ Partial Public NotInheritable Class BarChartFrm
                     End If
                     AxisHelper.EditTextLine(0, pos0, StringTable.ReadString(86689), Chart.Axis(0).Label, FormType)
                 Case Button152.Name
-                    _pendingChangeCount = 110
+                    _ghostAction = 110
                     If Chart.PlotData.Orientation = 0 Then
                         pos1 = 12
                     Else
@@ -73,7 +73,7 @@ Partial Public NotInheritable Class BarChartFrm
                     End If
                     AxisHelper.EditTextLine(1, pos1, StringTable.ReadString(86768), Chart.Axis(1).Label, FormType)
                 Case Button62.Name
-                    _pendingChangeCount = 111
+                    _ghostAction = 111
                     If Chart.PlotData.Orientation = 0 Then
                         pos2 = 10
                     Else
@@ -81,7 +81,7 @@ Partial Public NotInheritable Class BarChartFrm
                     End If
                     AxisHelper.EditTextLine(2, pos2, StringTable.ReadString(86847), Chart.Axis(2).Label, FormType)
                 Case Button13.Name
-                    _pendingChangeCount = 112
+                    _ghostAction = 112
                     If Chart.PlotData.Orientation = 0 Then
                         pos3 = 10
                     Else
@@ -89,11 +89,11 @@ Partial Public NotInheritable Class BarChartFrm
                     End If
                     AxisHelper.EditTextLine(3, pos3, StringTable.ReadString(86922), Chart.Axis(3).Label, FormType)
                 Case ButtonControl58.Name
-                    _pendingChangeCount = 113
+                    _ghostAction = 113
                     refPos0 = 13
                     AxisHelper.EditTextLine(0, refPos0, StringTable.ReadString(86997), Chart.Axis(0).Ref.Label, FormType)
                 Case ButtonControl70.Name
-                    _pendingChangeCount = 114
+                    _ghostAction = 114
                     refPos1 = 13
                     AxisHelper.EditTextLine(1, refPos1, StringTable.ReadString(87096), Chart.Axis(1).Ref.Label, FormType)
                 Case ButtonControl94.Name
@@ -104,10 +104,10 @@ Partial Public NotInheritable Class BarChartFrm
                     Else
                         refPos2 = 3
                     End If
-                    _pendingChangeCount = 115
+                    _ghostAction = 115
                     AxisHelper.EditTextLine(2, refPos2, StringTable.ReadString(87195), Chart.Axis(2).Ref.Label, FormType)
                 Case ButtonControl102.Name
-                    _pendingChangeCount = 116
+                    _ghostAction = 116
                     If Chart.PlotData.Orientation = 0 Then
                         refPos3 = 13
                     Else
@@ -115,49 +115,49 @@ Partial Public NotInheritable Class BarChartFrm
                     End If
                     AxisHelper.EditTextLine(3, refPos3, StringTable.ReadString(87288), Chart.Axis(3).Ref.Label, FormType)
                 Case Button12.Name
-                    _pendingChangeCount = 117
+                    _ghostAction = 117
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48201), Chart.Legend.Label, FormType)
                 Case Button076.Name
-                    _pendingChangeCount = 118
+                    _ghostAction = 118
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48244), Chart.Legend.Label2, FormType)
                 Case OkButton.Name
-                    _pendingChangeCount = 1
+                    _ghostAction = 1
                     AxisHelper.EditTextFormat(OkButton, Chart.Labs.Title1(2), StringTable.ReadString(48287), FormType)
                 Case Button2.Name
-                    _pendingChangeCount = 2
+                    _ghostAction = 2
                     AxisHelper.EditTextFormat(Button2, Chart.Labs.Title2(2), StringTable.ReadString(48354), FormType)
                 Case Button32.Name
-                    _pendingChangeCount = 3
+                    _ghostAction = 3
                     AxisHelper.EditTextFormat(Button32, Chart.Labs.Title1(3), StringTable.ReadString(48421), FormType)
                 Case Button1.Name
-                    _pendingChangeCount = 4
+                    _ghostAction = 4
                     AxisHelper.EditTextFormat(Button1, Chart.Labs.Title2(3), StringTable.ReadString(48494), FormType)
                 Case ButtonSlot7.Name
-                    _pendingChangeCount = 5
+                    _ghostAction = 5
                     AxisHelper.EditTextFormat(ButtonSlot7, Chart.Labs.Title1(0), StringTable.ReadString(48567), FormType)
                 Case ButtonSlot5.Name
-                    _pendingChangeCount = 6
+                    _ghostAction = 6
                     AxisHelper.EditTextFormat(ButtonSlot5, Chart.Labs.Title2(0), StringTable.ReadString(48636), FormType)
                 Case ButtonSlot3.Name
-                    _pendingChangeCount = 7
+                    _ghostAction = 7
                     AxisHelper.EditTextFormat(ButtonSlot3, Chart.Labs.Title1(1), StringTable.ReadString(48705), FormType)
                 Case ButtonSlot1.Name
-                    _pendingChangeCount = 8
+                    _ghostAction = 8
                     AxisHelper.EditTextFormat(ButtonSlot1, Chart.Labs.Title2(1), StringTable.ReadString(48776), FormType)
                 Case CancelButton.Name
-                    _pendingChangeCount = 9
+                    _ghostAction = 9
                     AxisHelper.EditTextFormat(CancelButton, Chart.Legend.Label, StringTable.ReadString(48847), FormType)
                 Case Button0802.Name
-                    _pendingChangeCount = 34
+                    _ghostAction = 34
                     AxisHelper.EditTextFormat(Button0802, Chart.Legend.Label2, StringTable.ReadString(48910), FormType)
                 Case ButtonControl60.Name
-                    _pendingChangeCount = 10
+                    _ghostAction = 10
                     AxisHelper.EditTextFormat(ButtonControl60, Chart.Axis(0).Ref.Label, StringTable.ReadString(48973), FormType)
                 Case ButtonNC4.Name
-                    _pendingChangeCount = 61
+                    _ghostAction = 61
                     AxisHelper.EditTextFormat(ButtonNC4, Chart.DataLabel, StringTable.ReadString(52164), FormType)
                 Case ButtonNC3.Name
-                    _pendingChangeCount = 62
+                    _ghostAction = 62
                     If Chart.PlotData.Orientation = 0 Then
                         dataLabelPos = 12
                     Else
@@ -165,34 +165,34 @@ Partial Public NotInheritable Class BarChartFrm
                     End If
                     AxisHelper.EditTextLine(0, dataLabelPos, StringTable.ReadString(52229), Chart.DataLabel, FormType)
                 Case ButtonControl72.Name
-                    _pendingChangeCount = 11
+                    _ghostAction = 11
                     AxisHelper.EditTextFormat(ButtonControl72, Chart.Axis(1).Ref.Label, StringTable.ReadString(49048), FormType)
                 Case ButtonControl96.Name
-                    _pendingChangeCount = 12
+                    _ghostAction = 12
                     AxisHelper.EditTextFormat(ButtonControl96, Chart.Axis(2).Ref.Label, StringTable.ReadString(49125), FormType)
                 Case ButtonControl104.Name
-                    _pendingChangeCount = 13
+                    _ghostAction = 13
                     AxisHelper.EditTextFormat(ButtonControl104, Chart.Axis(3).Ref.Label, StringTable.ReadString(49198), FormType)
                 Case Button4.Name
-                    _pendingChangeCount = 14
+                    _ghostAction = 14
                     AxisHelper.EditTextFormat(Button4, Chart.Axis(0).Label, StringTable.ReadString(87381), FormType)
                 Case Button162.Name
-                    _pendingChangeCount = 15
+                    _ghostAction = 15
                     AxisHelper.EditTextFormat(Button162, Chart.Axis(1).Label, StringTable.ReadString(87488), FormType)
                 Case Button5.Name
-                    _pendingChangeCount = 16
+                    _ghostAction = 16
                     AxisHelper.EditTextFormat(Button5, Chart.Axis(2).Label, StringTable.ReadString(87595), FormType)
                 Case Button14.Name
-                    _pendingChangeCount = 17
+                    _ghostAction = 17
                     AxisHelper.EditTextFormat(Button14, Chart.Axis(3).Label, StringTable.ReadString(87698), FormType)
                 Case Button52.Name
-                    _pendingChangeCount = 18
+                    _ghostAction = 18
                     AxisHelper.EditTextFormat(Button52, Chart.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), FormType)
                 Case Button72.Name
-                    _pendingChangeCount = 19
+                    _ghostAction = 19
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), Chart.Legend.GroupLabels(0).TxT, FormType)
                 Case Button6.Name
-                    _pendingChangeCount = 20
+                    _ghostAction = 20
                     ' List boxes are zero-based while the legend arrays start at 1, so
                     ' SelectedIndex + 1 is the array position. GroupOrder then maps that position
                     ' to the GLab index being edited. With no selection, SelectedIndex is -1,
@@ -201,109 +201,109 @@ Partial Public NotInheritable Class BarChartFrm
                     glabIndex1 = Chart.Legend.GroupOrder(CheckedListBox094.SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & glabIndex1.ToString() & StringTable.ReadString(49740), Chart.Legend.GroupLabels(glabIndex1).TxT, FormType)
                 Case Button15.Name
-                    _pendingChangeCount = 21
+                    _ghostAction = 21
                     glabIndex2 = Chart.Legend.GroupOrder(CheckedListBox094.SelectedIndex + 1)
                     AxisHelper.EditTextFormat(Button15, Chart.Legend.GroupLabels(glabIndex2).TxT, StringTable.ReadString(49713) & glabIndex2.ToString() & StringTable.ReadString(49767), FormType)
                 Case Button172.Name
-                    _pendingChangeCount = 26
+                    _ghostAction = 26
                     AxisHelper.EditTextFormat(Button172, Chart.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), FormType)
                 Case ButtonNC11.Name
-                    _pendingChangeCount = 27
+                    _ghostAction = 27
                     ' _vLabIndexes maps the list position to a VLab index, as GroupOrder does for
                     ' groups.
                     vlabIndex1 = _vLabIndexes(CheckedListBox092.SelectedIndex + 1)
                     AxisHelper.EditTextFormat(ButtonNC11, Chart.Legend.ValueLabels2(vlabIndex1).TxT, StringTable.ReadString(50023) & vlabIndex1.ToString() & StringTable.ReadString(49767), FormType)
                 Case Button16.Name
-                    _pendingChangeCount = 28
+                    _ghostAction = 28
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), Chart.Legend.ValueLabels2(0).TxT, FormType)
                 Case ButtonNC10.Name
-                    _pendingChangeCount = 29
+                    _ghostAction = 29
                     vlabIndex2 = _vLabIndexes(CheckedListBox092.SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & vlabIndex2.ToString() & StringTable.ReadString(49740), Chart.Legend.ValueLabels2(vlabIndex2).TxT, FormType)
                 Case Button23.Name
-                    _pendingChangeCount = 30
+                    _ghostAction = 30
                     AxisHelper.EditTextFormat(Button23, Chart.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), FormType)
                 Case ButtonNC15.Name
-                    _pendingChangeCount = 31
+                    _ghostAction = 31
                     ' _indexMapC maps the list position to an SLab index.
                     slabIndex1 = _indexMapC(CheckedListControl28.SelectedIndex + 1)
                     AxisHelper.EditTextFormat(ButtonNC15, Chart.Legend.SymbolLabels(slabIndex1).TxT, StringTable.ReadString(50216) & slabIndex1.ToString() & StringTable.ReadString(49767), FormType)
                 Case Button222.Name
-                    _pendingChangeCount = 32
+                    _ghostAction = 32
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), Chart.Legend.SymbolLabels(0).TxT, FormType)
                 Case ButtonNC14.Name
-                    _pendingChangeCount = 33
+                    _ghostAction = 33
                     slabIndex2 = _indexMapC(CheckedListControl28.SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & slabIndex2.ToString() & StringTable.ReadString(49740), Chart.Legend.SymbolLabels(slabIndex2).TxT, FormType)
                 Case ButtonNc6b.Name
-                    _pendingChangeCount = 35
+                    _ghostAction = 35
                     glabIndex3 = Chart.Legend.GroupOrder(CheckedListBox094.SelectedIndex + 1)
                     AxisHelper.EditTextFormat(ButtonNc6b, Chart.Legend.GroupLabels(glabIndex3).Title, StringTable.ReadString(50322), FormType)
                 Case ButtonNc4b.Name
-                    _pendingChangeCount = 36
+                    _ghostAction = 36
                     glabIndex4 = Chart.Legend.GroupOrder(CheckedListBox094.SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & glabIndex4.ToString() & StringTable.ReadString(50403), Chart.Legend.GroupLabels(glabIndex4).Title, FormType)
                 Case ButtonNC13.Name
-                    _pendingChangeCount = 39
+                    _ghostAction = 39
                     vlabIndex3 = _vLabIndexes(CheckedListBox092.SelectedIndex + 1)
                     AxisHelper.EditTextFormat(ButtonNC13, Chart.Legend.ValueLabels2(vlabIndex3).Title, StringTable.ReadString(50526), FormType)
                 Case ButtonNC12.Name
-                    _pendingChangeCount = 40
+                    _ghostAction = 40
                     vlabIndex4 = _vLabIndexes(CheckedListBox092.SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) & vlabIndex4.ToString() & StringTable.ReadString(50403), Chart.Legend.ValueLabels2(vlabIndex4).Title, FormType)
                 Case ButtonControl2.Name
-                    _pendingChangeCount = 41
+                    _ghostAction = 41
                     slabIndex3 = _indexMapC(CheckedListControl28.SelectedIndex + 1)
                     AxisHelper.EditTextFormat(ButtonControl2, Chart.Legend.SymbolLabels(slabIndex3).Title, StringTable.ReadString(50526), FormType)
                 Case ButtonNC16.Name
-                    _pendingChangeCount = 42
+                    _ghostAction = 42
                     slabIndex4 = _indexMapC(CheckedListControl28.SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & slabIndex4.ToString() & StringTable.ReadString(50403), Chart.Legend.SymbolLabels(slabIndex4).Title, FormType)
                 Case ButtonControl48.Name
-                    _pendingChangeCount = 201
+                    _ghostAction = 201
                     AxisHelper.EditTickmarks(0, ButtonControl48, Chart.Axis(0).Line, Chart.Axis(0).TickMajor, StringTable.ReadString(87801), 0, FormType)
                 Case ButtonControl34.Name
-                    _pendingChangeCount = 202
+                    _ghostAction = 202
                     AxisHelper.EditTickmarks(0, ButtonControl34, Chart.Axis(0).Line, Chart.Axis(0).TickMinor, StringTable.ReadString(87872), 0, FormType)
                 Case ButtonControl50.Name
-                    _pendingChangeCount = 203
+                    _ghostAction = 203
                     AxisHelper.EditTickmarks(0, ButtonControl50, Chart.Axis(1).Line, Chart.Axis(1).TickMajor, StringTable.ReadString(87943), 0, FormType)
                 Case ButtonControl36.Name
-                    _pendingChangeCount = 204
+                    _ghostAction = 204
                     AxisHelper.EditTickmarks(0, ButtonControl36, Chart.Axis(1).Line, Chart.Axis(1).TickMinor, StringTable.ReadString(88014), 0, FormType)
                 Case ButtonControl84.Name
-                    _pendingChangeCount = 205
+                    _ghostAction = 205
                     AxisHelper.EditTickmarks(0, ButtonControl84, Chart.Axis(2).Line, Chart.Axis(2).TickMajor, StringTable.ReadString(88085), 1, FormType)
                 Case ButtonControl82.Name
-                    _pendingChangeCount = 207
+                    _ghostAction = 207
                     AxisHelper.EditTickmarks(0, ButtonControl82, Chart.Axis(3).Line, Chart.Axis(3).TickMajor, StringTable.ReadString(88140), 1, FormType)
                 Case ButtonControl56.Name
-                    _pendingChangeCount = 209
+                    _ghostAction = 209
                     AxisHelper.EditNumberFormat(StringTable.ReadString(88195), Chart.Axis(0).Ref.Format, FormType)
                 Case ButtonControl68.Name
-                    _pendingChangeCount = 210
+                    _ghostAction = 210
                     AxisHelper.EditNumberFormat(StringTable.ReadString(88240), Chart.Axis(1).Ref.Format, FormType)
                 Case ButtonNC5.Name
-                    _pendingChangeCount = 211
+                    _ghostAction = 211
                     AxisHelper.EditNumberFormat(StringTable.ReadString(88285), Chart.DataLabelFormat, FormType)
                 ' Both grid buttons open the same editor, which covers axes 0 and 1 together.
                 Case ButtonControl52.Name, ButtonControl38.Name
-                    _pendingChangeCount = 218
+                    _ghostAction = 218
                     AxisHelper.EditAxisGrids(Chart.Axis(0), Chart.Axis(1), _majorFlagsAxis0And1, _minorFlagsAxis0And1, StringTable.ReadString(88320), FormType, False)
                 ' ButtonNc56 and ButtonNc54 open the same dialog with the same caption and differ
                 ' only in the code stored.
                 Case ButtonNc56.Name
-                    _pendingChangeCount = 219
+                    _ghostAction = 219
                     PlotFormFactory.ShowAxisExtendDialog(Chart.Meta, StringTable.ReadString(51528), FormType)
                 Case ButtonNc54.Name
-                    _pendingChangeCount = 220
+                    _ghostAction = 220
                     PlotFormFactory.ShowAxisExtendDialog(Chart.Meta, StringTable.ReadString(51528), FormType)
                 Case Button3.Name
-                    _pendingChangeCount = 321
+                    _ghostAction = 321
                     AxisHelper.EditTextFormat(Button3, Chart.Labs.Comments(CheckedListBox102.SelectedIndex + 1), StringTable.ReadString(51897), FormType)
                 Case ButtonNC2.Name
                     ' The fill caption depends on whether bars or dots are drawn.
-                    _pendingChangeCount = 561
+                    _ghostAction = 561
                     If Chart.BarS.BarOrDot = Enums._BarOrDot.Bar Then
                         fillCaption = StringTable.ReadString(78172)
                     Else
@@ -311,19 +311,19 @@ Partial Public NotInheritable Class BarChartFrm
                     End If
                     AxisHelper.ShowLineFormDialog(StringTable.ReadString(88397), Chart.BarS.ConnectBetweenMeans.Line, Chart.BarS.ConnectBetweenMeans.LineAddEnds, True, fillCaption, Enums._SourceType.Fills, Chart.BarS.FillGroups, FormType, False, 0)
                 Case FifthButton.Name
-                    _pendingChangeCount = 562
+                    _ghostAction = 562
                     AxisHelper.ShowLineFormDialog(StringTable.ReadString(88460), Chart.BarS.ConnectWithinMeans.Line, Chart.BarS.ConnectWithinMeans.LineAddEnds, False, StringTable.ReadString(78172), Enums._SourceType.Fills, Chart.BarS.FillGroups, FormType, False, 0)
                 Case ThirdButton.Name
-                    _pendingChangeCount = 557
+                    _ghostAction = 557
                     AxisHelper.ShowLineFormDialog(StringTable.ReadString(78149), Chart.BarS.Border.Line, Chart.BarS.Border.LineAddEnds, FormType)
                 Case FirstButton.Name
-                    _pendingChangeCount = 558
+                    _ghostAction = 558
                     AxisHelper.ShowLineFormDialog(StringTable.ReadString(88521), Chart.BarS.Line.Line, Chart.BarS.Line.LineAddEnds, True, StringTable.ReadString(88554), Enums._SourceType.Fills, Chart.BarS.FillGroups, FormType, False, 0)
                 Case FourthButton.Name
-                    _pendingChangeCount = 559
+                    _ghostAction = 559
                     AxisHelper.ShowSymbolFormatDialog(StringTable.ReadString(9382), Chart.BarS.SymGroups, FormType)
                 Case SecondButton.Name
-                    _pendingChangeCount = 560
+                    _ghostAction = 560
                     AxisHelper.ShowFillDialog3(StringTable.ReadString(78172), Chart.BarS.FillGroups, FormType)
                 Case Button18.Name
                     Chart.NumLines += 1

@@ -721,7 +721,7 @@ Partial Public NotInheritable Class BarChartFrm
     ''' Nothing until assigned.
     ''' </summary>
     Friend _fileNameText As String
-    Private _pendingChangeCount As Integer
+    Private _ghostAction As Integer
     ''' <summary>
     ''' An enum field starts at the underlying value 0, whether or not _FormType has a member with
     ''' that value. Set it before the form relies on it.

@@ -11,13 +11,13 @@ Partial Public NotInheritable Class CFPlotFrm
         Dim tmp As String = TPB.Name
         ' Buttons are matched by Name, so each button name must be unique on the form.
         If tmp = SplitButton34.Name Then
-            _currentStep = 44
+            _ghostAction = 44
             PlotRenderer3.EditFill(SplitButton34, _scatterPlot.PD.BackgroundFill, _dialogMode)
         ElseIf tmp = SplitButton33.Name Then
-            _currentStep = 45
+            _ghostAction = 45
             PlotRenderer3.EditFill(SplitButton33, _scatterPlot.PD.InteriorFill, _dialogMode)
         ElseIf tmp = PrintSplitButton.Name Then
-            _currentStep = 43
+            _ghostAction = 43
             PlotRenderer3.EditFill(PrintSplitButton, _scatterPlot.Legend.Fill, _dialogMode)
         End If
         ' The redraw runs even when the sender matched none of the three buttons.
@@ -52,7 +52,7 @@ Partial Public NotInheritable Class CFPlotFrm
         Dim tmp As String = TPB.Name
         If tmp = GetSplitButton012.Name Then
             Grp = CheckedList6.SelectedIndex + 1
-            _currentStep = 46
+            _ghostAction = 46
             ' Remembers which extra-symbol group was edited, one-based.
             _gridRowIndex = Grp
             ' The title shows the one-based group number. Group 2 gives "Extra Symbols Color #2".

@@ -5,7 +5,7 @@ Namespace ZENDEZO
 Partial Public NotInheritable Class CFPlotFrm
 	Inherits System.Windows.Forms.Form
 	''' <summary>
-	''' Puts back the one setting that _currentStep says was being previewed, using the form's saved
+	''' Puts back the one setting that _ghostAction says was being previewed, using the form's saved
 	''' field, then redraws. Each branch assigns the result of Clone rather than the saved field
 	''' itself, so the saved field stays with the form and is never placed into _scatterPlot.
 	''' </summary>
@@ -29,7 +29,7 @@ Partial Public NotInheritable Class CFPlotFrm
         ' first line, 201 to 233 for ticks, bars, whole axes, meta and number formats, 301 to 329
         ' for lines and frames, and 600 to 628 for fitted lines and fills. A number with no case,
         ' such as 50 to 100, 234 to 300 or 313 to 316, restores nothing.
-        Select Case _currentStep
+        Select Case _ghostAction
             Case 1
                 ' Steps 1 to 8 alternate between Title1 and Title2 and visit slots 2, 3, 0 and 1
                 ' in that order. Steps 101 to 108 repeat the same mapping.

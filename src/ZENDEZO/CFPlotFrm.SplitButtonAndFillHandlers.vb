@@ -87,59 +87,59 @@ Partial Public Class CFPlotFrm
         Select Case chk.Name
             Case SplitButton01.Name
                 ' Each button records its own step number before its dialog opens.
-                _currentStep = 301
+                _ghostAction = 301
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(55254), SplitButton01, _scatterPlot.Axis(0).Line, _scatterPlot.Axis(0).LineAddEnds, _dialogMode)
             Case SplitButton4.Name
-                _currentStep = 302
+                _ghostAction = 302
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(55297), SplitButton4, _scatterPlot.Axis(1).Line, _scatterPlot.Axis(1).LineAddEnds, _dialogMode)
             Case SplitButton5.Name
-                _currentStep = 303
+                _ghostAction = 303
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(55342), SplitButton5, _scatterPlot.Axis(2).Line, _scatterPlot.Axis(2).LineAddEnds, _dialogMode)
             Case SplitButton02.Name
-                _currentStep = 304
+                _ghostAction = 304
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(55383), SplitButton02, _scatterPlot.Axis(3).Line, _scatterPlot.Axis(3).LineAddEnds, _dialogMode)
             Case SplitButton06.Name
-                _currentStep = 305
+                _ghostAction = 305
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(55430), SplitButton06, _scatterPlot.Axis(0).GridMajor.Line, _scatterPlot.Axis(0).GridMajor.LineAddEnds, _dialogMode)
                 ' Follows the dialog call, so axis 1 copies whatever major grid line axis 0 holds
                 ' once the dialog returns.
                 _scatterPlot.Axis(1).GridMajor.Line = _scatterPlot.Axis(0).GridMajor.Line.Clone
             Case SplitButton05.Name
-                _currentStep = 306
+                _ghostAction = 306
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(55499), SplitButton05, _scatterPlot.Axis(0).GridMinor.Line, _scatterPlot.Axis(0).GridMinor.LineAddEnds, _dialogMode)
                 _scatterPlot.Axis(1).GridMinor.Line = _scatterPlot.Axis(0).GridMinor.Line.Clone
             Case SplitButton04.Name
-                _currentStep = 309
+                _ghostAction = 309
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(55568), SplitButton04, _scatterPlot.GridLine1(1).Line, _scatterPlot.GridLine1(1).LineAddEnds, _dialogMode)
             Case SplitButton03.Name
-                _currentStep = 310
+                _ghostAction = 310
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(55635), SplitButton03, _scatterPlot.GridLine2(1).Line, _scatterPlot.GridLine2(1).LineAddEnds, _dialogMode)
             Case SplitButton3.Name
-                _currentStep = 307
+                _ghostAction = 307
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(55702), SplitButton3, _scatterPlot.Axis(3).GridMajor.Line, _scatterPlot.Axis(3).GridMajor.LineAddEnds, _dialogMode)
                 _scatterPlot.Axis(2).GridMajor.Line = _scatterPlot.Axis(3).GridMajor.Line.Clone
             Case SplitButton2.Name
-                _currentStep = 308
+                _ghostAction = 308
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(55771), SplitButton2, _scatterPlot.Axis(3).GridMinor.Line, _scatterPlot.Axis(3).GridMinor.LineAddEnds, _dialogMode)
                 _scatterPlot.Axis(2).GridMinor.Line = _scatterPlot.Axis(3).GridMinor.Line.Clone
             Case SplitButton1.Name
-                _currentStep = 311
+                _ghostAction = 311
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(55568), SplitButton1, _scatterPlot.GridLine1(0).Line, _scatterPlot.GridLine1(0).LineAddEnds, _dialogMode)
             Case SplitButton07.Name
-                _currentStep = 312
+                _ghostAction = 312
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(55840), SplitButton07, _scatterPlot.GridLine2(0).Line, _scatterPlot.GridLine2(0).LineAddEnds, _dialogMode)
             Case SplitActionButton1.Name
-                _currentStep = 329
+                _ghostAction = 329
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(55907), SplitActionButton1, _scatterPlot.PD.BackgroundFrame, _scatterPlot.PD.BackgroundFrameAddEnds, _dialogMode)
             Case ExportSplitButton2.Name
-                _currentStep = 319
+                _ghostAction = 319
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(55964), ExportSplitButton2, _scatterPlot.Legend.Frame, _scatterPlot.Legend.FrameAddEnds, _dialogMode)
             Case ExportSplitButton.Name
                 ' The series number is read again here and also goes into the dialog title. For
                 ' example, the second entry gives Line(2) and a title with "2" between the two
                 ' strings.
                 nLine = CheckedList5.SelectedIndex + 1
-                _currentStep = 320
+                _ghostAction = 320
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(56013) & nLine.ToString() & Reporting.StringTable.ReadString(55239), ExportSplitButton, _scatterPlot.Line(nLine).Line, _scatterPlot.Line(nLine).LineAddEnds, _dialogMode)
         End Select
 

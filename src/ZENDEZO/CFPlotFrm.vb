@@ -877,11 +877,11 @@ Partial Public NotInheritable Class CFPlotFrm
     Dim _columnNames() As String
 
     ''' <summary>
-    ''' _pendingTabIndex, _currentStep and _dialogMode start at 0, and nothing in their type tells
+    ''' _pendingTabIndex, _ghostAction and _dialogMode start at 0, and nothing in their type tells
     ''' an unset value from a deliberate 0.
     ''' </summary>
     Dim _pendingTabIndex As Integer
-    Dim _currentStep As Integer
+    Dim _ghostAction As Integer
 
     ''' <summary>
     ''' Friend fields can be read and replaced by any code in the same assembly, not only by this

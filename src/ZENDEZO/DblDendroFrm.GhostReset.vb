@@ -5,7 +5,7 @@ Partial Public NotInheritable Class DblDendroFrm
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Stores the style being edited into the chart element chosen by _dataCount, then starts the
+    ''' Stores the style being edited into the chart element chosen by _ghostAction, then starts the
     ''' redraw. Stored values are clones, so later edits to the editing buffers do not reach the
     ''' chart until this runs again. The buffer that matches the code (text, fill, symbol, tick
     ''' mark, number format, axis, meta, line, gradient) must already hold the settings to apply.
@@ -17,7 +17,7 @@ Partial Public NotInheritable Class DblDendroFrm
         Dim i1 As Integer, i2 As Integer
 
         ' A code with no matching case changes nothing, yet the redraw below still starts.
-        Select Case _dataCount
+        Select Case _ghostAction
             ' Odd codes write Title1 and even codes write Title2. For codes 1 to 8 the slot order
             ' is 2, 3, 0, 1, not the order of the codes.
             Case 1

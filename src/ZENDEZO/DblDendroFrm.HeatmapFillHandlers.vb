@@ -19,7 +19,7 @@ Partial Public NotInheritable Class DblDendroFrm
 	Private Sub ApplyHeatmapFillByForm(sender As Object, e As EventArgs)
 		Dim MyButton As RenlevoControls.SplitButton = CType(sender, RenlevoControls.SplitButton)
 
-		_dataCount = 322
+		_ghostAction = 322
 
 		Reporting.PlotRenderer3.EditGradient(btnHeatMapColors, _dendroStructure.HeatmapFill, _formType)
 

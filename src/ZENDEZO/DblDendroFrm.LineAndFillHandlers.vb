@@ -51,27 +51,27 @@ Partial Public NotInheritable Class DblDendroFrm
         ' The branch is chosen by comparing control names, so every button wired here needs a
         ' unique Name. If two names matched, only the first branch would run.
         If ButName = cmdGridMajorColor1Plus.Name Then
-            _dataCount = 301
+            _ghostAction = 301
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(152640), cmdGridMajorColor1Plus, _dendroStructure.Axis(0).Line, _dendroStructure.Axis(0).LineAddEnds, _formType)
 
 
         ElseIf ButName = cmdGridMajorColor2Plus.Name Then
-            _dataCount = 302
+            _ghostAction = 302
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(152731),
                                 cmdGridMajorColor2Plus, _dendroStructure.Axis(1).Line,
                                 _dendroStructure.Axis(1).LineAddEnds, _formType)
 
         ElseIf ButName = cmdGridMajorColor3Plus.Name Then
-            _dataCount = 303
+            _ghostAction = 303
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(152822),
                                 cmdGridMajorColor3Plus, _dendroStructure.Axis(2).Line,
                                 _dendroStructure.Axis(2).LineAddEnds, _formType)
 
         ElseIf ButName = cmdGridMajorColor4Plus.Name Then
-            _dataCount = 304
+            _ghostAction = 304
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(152903), cmdGridMajorColor4Plus, _dendroStructure.Axis(3).Line, _dendroStructure.Axis(3).LineAddEnds, _formType)
         ElseIf ButName = SplitButton2.Name Then
-            _dataCount = 305
+            _ghostAction = 305
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(152984),
                                 SplitButton2,
                                 _dendroStructure.Axis(0).GridMajor.Line,
@@ -86,7 +86,7 @@ Partial Public NotInheritable Class DblDendroFrm
 
         ElseIf ButName = SplitButton3.Name Then
 
-            _dataCount = 306
+            _ghostAction = 306
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(153061),
                                 SplitButton3, _dendroStructure.Axis(0).GridMinor.Line,
                                 _dendroStructure.Axis(0).GridMinor.LineAddEnds, _formType)
@@ -98,7 +98,7 @@ Partial Public NotInheritable Class DblDendroFrm
 
 
         ElseIf ButName = cmdGridMinorColor2Plus.Name Then
-            _dataCount = 307
+            _ghostAction = 307
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(153136),
                                 cmdGridMinorColor2Plus, _dendroStructure.Axis(3).GridMajor.Line,
                                 _dendroStructure.Axis(3).GridMajor.LineAddEnds, _formType)
@@ -108,7 +108,7 @@ Partial Public NotInheritable Class DblDendroFrm
             _dendroStructure.Axis(2).GridMajor.Line = _dendroStructure.Axis(3).GridMajor.Line.Clone
 
         ElseIf ButName = SplitButton4.Name Then
-            _dataCount = 308
+            _ghostAction = 308
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88990),
                                 SplitButton4,
                                 _dendroStructure.Axis(3).GridMinor.Line,
@@ -121,14 +121,14 @@ Partial Public NotInheritable Class DblDendroFrm
 
         ElseIf ButName = SplitButton1.Name Then
 
-            _dataCount = 309
+            _ghostAction = 309
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(153203),
                                 SplitButton1, _dendroStructure.GridLine1(1).Line,
                                 _dendroStructure.GridLine1(1).LineAddEnds, _formType)
 
 
         ElseIf ButName = cmdGridLine1Color2Plus.Name Then
-            _dataCount = 310
+            _ghostAction = 310
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(153298),
                                 cmdGridLine1Color2Plus, _dendroStructure.GridLine2(1).Line,
                                 _dendroStructure.GridLine2(1).LineAddEnds, _formType)
@@ -136,28 +136,28 @@ Partial Public NotInheritable Class DblDendroFrm
         ElseIf ButName = cmdGridLine2Color1Plus.Name Then
 
             'grid line change
-            _dataCount = 311
+            _ghostAction = 311
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(153393),
                                 cmdGridLine2Color1Plus, _dendroStructure.GridLine1(0).Line,
                                 _dendroStructure.GridLine1(0).LineAddEnds, _formType)
 
 
         ElseIf ButName = cmdGridLine2Color2Plus.Name Then
-            _dataCount = 312
+            _ghostAction = 312
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(153478),
                                 cmdGridLine2Color2Plus, _dendroStructure.GridLine2(0).Line,
                                 _dendroStructure.GridLine2(0).LineAddEnds, _formType)
 
         ElseIf ButName = cmddBackgroundColorPlus.Name Then
             'background frame change
-            _dataCount = 329
+            _ghostAction = 329
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55907),
                                 cmddBackgroundColorPlus, _dendroStructure.PlotData.BackgroundFrame,
                                 _dendroStructure.PlotData.BackgroundFrameAddEnds, _formType)
 
         ElseIf ButName = cmdLegendFramePlus.Name Then
             'frame change
-            _dataCount = 319
+            _ghostAction = 319
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55964),
             cmdLegendFramePlus, _dendroStructure.Legend.Frame,
             _dendroStructure.Legend.FrameAddEnds, _formType)
@@ -167,7 +167,7 @@ Partial Public NotInheritable Class DblDendroFrm
             ' The list is zero-based and Line is indexed from one, so the third entry (index 2)
             ' edits Line(3). With nothing selected SelectedIndex is -1, which gives series 0.
             series = cboSeries1.SelectedIndex + 1
-            _dataCount = 320
+            _ghostAction = 320
             ' The dialog title puts the series number between two table strings, so each series
             ' gets its own caption.
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(56013) & series.ToString & StringTable.ReadString(55239),
@@ -175,7 +175,7 @@ Partial Public NotInheritable Class DblDendroFrm
                                 _dendroStructure.Line(series).LineAddEnds, _formType)
 
         ElseIf ButName = SplitButton25.Name Then
-            _dataCount = 323
+            _ghostAction = 323
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(153563),
                                 SplitButton25, _dendroStructure.GL.Line,
                                 _dendroStructure.GL.LineAddEnds, _formType)
@@ -184,7 +184,7 @@ Partial Public NotInheritable Class DblDendroFrm
         ElseIf ButName = cmDNonClusterLineColorPlus.Name Then
 
 
-            _dataCount = 558
+            _ghostAction = 558
 
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(153630),
                                 cmDNonClusterLineColorPlus, _dendroStructure.Parms.NonClusterLineRows,
@@ -193,7 +193,7 @@ Partial Public NotInheritable Class DblDendroFrm
         ElseIf ButName = cmDNonClusterLineColorVarsPlus.Name Then
 
 
-            _dataCount = 568
+            _ghostAction = 568
 
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(153715),
                                 cmDNonClusterLineColorVarsPlus, _dendroStructure.Parms.NonClusterLineVars,
@@ -201,7 +201,7 @@ Partial Public NotInheritable Class DblDendroFrm
 
         ElseIf ButName = Btn_HeatMapFrame.Name Then
 
-            _dataCount = 571
+            _ghostAction = 571
 
             ' Unlike the other branches, the heat-map frame call passes no AddEnds setting.
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(153810),
@@ -264,7 +264,7 @@ Partial Public NotInheritable Class DblDendroFrm
 
     End Sub
     ''' <summary>
-    ''' Each branch sets its own code in _dataCount before opening the fill editor for the matching
+    ''' Each branch sets its own code in _ghostAction before opening the fill editor for the matching
     ''' setting.
     ''' </summary>
     Private Sub PickFillColorClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -278,27 +278,27 @@ Partial Public NotInheritable Class DblDendroFrm
         ' The same fill buttons also raise ApplyFillIndexClick, which updates these same fill
         ' settings from the drop-down index.
         If ButName = cmdBackgroundInteriorFillPlus.Name Then
-            _dataCount = 44
+            _ghostAction = 44
             PlotRenderer3.EditFill(cmdBackgroundInteriorFillPlus,
                                 _dendroStructure.PlotData.BackgroundFill,
                                 _formType)
 
         ElseIf ButName = cmdInteriorFillPlus.Name Then
-            _dataCount = 45
+            _ghostAction = 45
 
             PlotRenderer3.EditFill(cmdInteriorFillPlus,
                                 _dendroStructure.PlotData.InteriorFill,
                                 _formType)
 
         ElseIf ButName = cmdLegendFillPlus.Name Then
-            _dataCount = 43
+            _ghostAction = 43
 
             PlotRenderer3.EditFill(cmdLegendFillPlus,
                                 _dendroStructure.Legend.Fill,
                                 _formType)
 
         ElseIf ButName = cmdColorBox1Plus.Name Then
-            _dataCount = 559
+            _ghostAction = 559
 
             PlotRenderer3.EditFill(cmdColorBox1Plus,
                                 _dendroStructure.Parms.NonClusterFillRows,
@@ -306,13 +306,13 @@ Partial Public NotInheritable Class DblDendroFrm
 
 
         ElseIf ButName = cmdColorBox2Plus.Name Then
-            _dataCount = 569
+            _ghostAction = 569
             PlotRenderer3.EditFill(cmdColorBox2Plus,
              _dendroStructure.Parms.NonClusterFillVars,
              _formType)
 
         ElseIf ButName = cmdMissingValueFillPlus.Name Then
-            _dataCount = 324
+            _ghostAction = 324
             PlotRenderer3.EditFill(cmdMissingValueFillPlus,
                                 _dendroStructure.MissingValueFill,
                                 _formType)

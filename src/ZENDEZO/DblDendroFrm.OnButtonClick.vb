@@ -21,34 +21,34 @@ Partial Public NotInheritable Class DblDendroFrm
             ' a distinct Name, because a later Case with an already matched name never runs.
             Select Case Element
                 Case ButtonNc4.Name
-                    ' Each branch stores its own code in _dataCount before opening its editor.
+                    ' Each branch stores its own code in _ghostAction before opening its editor.
                     ' Branches without an assignment leave the previous value in place, and the
                     ' Else branch resets it to 0.
-                    _dataCount = 101
+                    _ghostAction = 101
                     AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47473), _dendroStructure.Labs.Title1(2), _formType)
                 Case ButtonNC6.Name
-                    _dataCount = 102
+                    _ghostAction = 102
                     AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47510), _dendroStructure.Labs.Title2(2), _formType)
                 Case ButtonNc5.Name
-                    _dataCount = 103
+                    _ghostAction = 103
                     AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47547), _dendroStructure.Labs.Title1(3), _formType)
                 Case ButtonNc3.Name
-                    _dataCount = 104
+                    _ghostAction = 104
                     AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47590), _dendroStructure.Labs.Title2(3), _formType)
                 Case ButtonNc23.Name
-                    _dataCount = 105
+                    _ghostAction = 105
                     AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47633), _dendroStructure.Labs.Title1(0), _formType)
                 Case ButtonNc21.Name
-                    _dataCount = 106
+                    _ghostAction = 106
                     AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47672), _dendroStructure.Labs.Title2(0), _formType)
                 Case ButtonNc19.Name
-                    _dataCount = 107
+                    _ghostAction = 107
                     AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47711), _dendroStructure.Labs.Title1(1), _formType)
                 Case ButtonNc17.Name
-                    _dataCount = 108
+                    _ghostAction = 108
                     AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47752), _dendroStructure.Labs.Title2(1), _formType)
                 Case ButtonNC2.Name
-                    _dataCount = 109
+                    _ghostAction = 109
                     If _dendroStructure.PlotData.Orientation = 0 Then
                         x = 18
                     Else
@@ -88,7 +88,7 @@ Partial Public NotInheritable Class DblDendroFrm
                             _dendroStructure.Axis(1).Label.CopyArraysFrom(_dendroStructure.Parms.Layout(0, 0, 1, 2))
                     End Select
                 Case ButtonNc11.Name
-                    _dataCount = 110
+                    _ghostAction = 110
                     If _dendroStructure.PlotData.Orientation = 0 Then
                         y = 18
                     Else
@@ -123,7 +123,7 @@ Partial Public NotInheritable Class DblDendroFrm
                             _dendroStructure.Axis(0).Label.CopyArraysFrom(_dendroStructure.Parms.Layout(0, 0, 0, 0))
                     End Select
                 Case ButtonNC1.Name
-                    _dataCount = 111
+                    _ghostAction = 111
                     If _dendroStructure.PlotData.Orientation = 0 Then
                         z = 10
                     Else
@@ -159,7 +159,7 @@ Partial Public NotInheritable Class DblDendroFrm
                             _dendroStructure.Axis(3).Label.CopyArraysFrom(_dendroStructure.Parms.Layout(0, 1, 0, 2))
                     End Select
                 Case ButtonNc9.Name
-                    _dataCount = 112
+                    _ghostAction = 112
                     If _dendroStructure.PlotData.Orientation = 0 Then
                         aa = 10
                     Else
@@ -194,7 +194,7 @@ Partial Public NotInheritable Class DblDendroFrm
                 ' Same scheme with first index 1: reference labels are edited in Layout(1, ...)
                 ' and copied into the axis Ref.Label.
                 Case ButtonNc21.Name
-                    _dataCount = 119
+                    _ghostAction = 119
                     af = 22
                     Select Case _dendroStructure.Parms.iLayOut
                         Case 0
@@ -223,7 +223,7 @@ Partial Public NotInheritable Class DblDendroFrm
                             _dendroStructure.Axis(0).Ref.Label.CopyArraysFrom(_dendroStructure.Parms.Layout(1, 0, 0, 0))
                     End Select
                 Case ButtonNc20.Name
-                    _dataCount = 120
+                    _ghostAction = 120
                     r = -1
                     Select Case _dendroStructure.Parms.iLayOut
                         Case 0
@@ -253,7 +253,7 @@ Partial Public NotInheritable Class DblDendroFrm
                     End Select
                 Case ButtonNc14.Name
                     x = -1
-                    _dataCount = 115
+                    _ghostAction = 115
                     Select Case _dendroStructure.Parms.iLayOut
                         Case 0
                             AxisHelper.EditTextLine(60, x, StringTable.ReadString(150417), _dendroStructure.Parms.Layout(1, 1, 0, 1), _formType)
@@ -281,7 +281,7 @@ Partial Public NotInheritable Class DblDendroFrm
                             _dendroStructure.Axis(3).Ref.Label.CopyArraysFrom(_dendroStructure.Parms.Layout(1, 1, 0, 2))
                     End Select
                 Case ButtonNc7.Name
-                    _dataCount = 116
+                    _ghostAction = 116
                     y = -1
                     Select Case _dendroStructure.Parms.iLayOut
                         Case 0
@@ -310,13 +310,13 @@ Partial Public NotInheritable Class DblDendroFrm
                             _dendroStructure.Axis(2).Ref.Label.CopyArraysFrom(_dendroStructure.Parms.Layout(1, 1, 1, 0))
                     End Select
                 Case ButtonNc8.Name
-                    _dataCount = 117
+                    _ghostAction = 117
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48201), _dendroStructure.Legend.Label, _formType)
                 Case Button04.Name
-                    _dataCount = 118
+                    _ghostAction = 118
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48244), _dendroStructure.Legend.Label2, _formType)
                 Case Button14.Name
-                    _dataCount = 1
+                    _ghostAction = 1
                     Btn = Button14
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.Labs.Title1(2), StringTable.ReadString(48287), _formType)
                     ' This fetch, edit, store-back pattern writes Btn back through the setter. The
@@ -324,117 +324,117 @@ Partial Public NotInheritable Class DblDendroFrm
                     ' thrown.
                     Button14 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button18.Name
-                    _dataCount = 2
+                    _ghostAction = 2
                     Btn = Button18
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.Labs.Title2(2), StringTable.ReadString(48354), _formType)
                     Button18 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button26.Name
-                    _dataCount = 3
+                    _ghostAction = 3
                     Btn = Button26
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.Labs.Title1(3), StringTable.ReadString(48421), _formType)
                     Button26 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button17.Name
-                    _dataCount = 4
+                    _ghostAction = 4
                     Btn = Button17
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.Labs.Title2(3), StringTable.ReadString(48494), _formType)
                     Button172 = CType(Btn, RenlevoControls.ButtonNC)
                 Case ButtonNc24.Name
-                    _dataCount = 5
+                    _ghostAction = 5
                     Btn = ButtonNc24
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.Labs.Title1(0), StringTable.ReadString(48567), _formType)
                     ButtonNc24 = CType(Btn, RenlevoControls.ButtonNC)
                 Case ButtonNc22.Name
-                    _dataCount = 6
+                    _ghostAction = 6
                     Btn = ButtonNc22
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.Labs.Title2(0), StringTable.ReadString(48636), _formType)
                     ButtonNc22 = CType(Btn, RenlevoControls.ButtonNC)
                 Case ButtonNc20.Name
-                    _dataCount = 7
+                    _ghostAction = 7
                     Btn = ButtonNc20
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.Labs.Title1(1), StringTable.ReadString(48705), _formType)
                     ButtonNc20 = CType(Btn, RenlevoControls.ButtonNC)
                 Case ButtonNc18.Name
-                    _dataCount = 8
+                    _ghostAction = 8
                     Btn = ButtonNc18
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.Labs.Title2(1), StringTable.ReadString(48776), _formType)
                     ButtonNc18 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button13.Name
-                    _dataCount = 9
+                    _ghostAction = 9
                     Btn = Button13
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.Label, StringTable.ReadString(48847), _formType)
                     Button13 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button06.Name
-                    _dataCount = 34
+                    _ghostAction = 34
                     Btn = Button06
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.Label2, StringTable.ReadString(48910), _formType)
                     Button06 = CType(Btn, RenlevoControls.ButtonNC)
                 Case ButtonNc13.Name
-                    _dataCount = 10
+                    _ghostAction = 10
                     Btn = ButtonNc13
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.Axis(0).Ref.Label, StringTable.ReadString(150559), _formType)
                     ButtonNc13 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button39.Name
-                    _dataCount = 11
+                    _ghostAction = 11
                     Btn = Button39
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.Axis(1).Ref.Label, StringTable.ReadString(150676), _formType)
                     Button392 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button40.Name
-                    _dataCount = 12
+                    _ghostAction = 12
                     Btn = Button40
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.Axis(2).Ref.Label, StringTable.ReadString(150789), _formType)
                     Button40 = CType(Btn, RenlevoControls.ButtonNC)
                 Case ButtonNc15.Name
-                    _dataCount = 13
+                    _ghostAction = 13
                     Btn = ButtonNc15
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.Axis(3).Ref.Label, StringTable.ReadString(150892), _formType)
                     ButtonNc15 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button302.Name
-                    _dataCount = 14
+                    _ghostAction = 14
                     Btn = Button302
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.Axis(1).Label, StringTable.ReadString(150999), _formType)
                     Button30 = CType(Btn, RenlevoControls.ButtonNC)
                 Case ButtonNc12.Name
-                    _dataCount = 15
+                    _ghostAction = 15
                     Btn = ButtonNc12
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.Axis(0).Label, StringTable.ReadString(151092), _formType)
                     ButtonNc12 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button31.Name
-                    _dataCount = 16
+                    _ghostAction = 16
                     Btn = Button31
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.Axis(3).Label, StringTable.ReadString(151189), _formType)
                     Button312 = CType(Btn, RenlevoControls.ButtonNC)
                 Case ButtonNc10.Name
-                    _dataCount = 17
+                    _ghostAction = 17
                     Btn = ButtonNc10
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.Axis(2).Label, StringTable.ReadString(151276), _formType)
                     ButtonNc10 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button622.Name
-                    _dataCount = 18
+                    _ghostAction = 18
                     Btn = Button622
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), _formType)
                     Button63 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button72.Name
-                    _dataCount = 19
+                    _ghostAction = 19
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), _dendroStructure.Legend.GroupLabels(0).TxT, _formType)
                 Case Button64.Name
-                    _dataCount = 20
+                    _ghostAction = 20
                     ' List row r maps to GroupOrder(r + 1). Entry 0 (GLab(0)) is edited only by
                     ' its own two buttons. If SelectedIndex is -1, the lookup uses entry 0.
                     Dim GroupNum As Integer = _dendroStructure.Legend.GroupOrder(GetCheckedListBox21().SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupNum.ToString() & StringTable.ReadString(49740), _dendroStructure.Legend.GroupLabels(GroupNum).TxT, _formType)
                 Case GroupLabelButton.Name
-                    _dataCount = 21
+                    _ghostAction = 21
                     Dim GroupNum As Integer = _dendroStructure.Legend.GroupOrder(GetCheckedListBox21().SelectedIndex + 1)
                     Btn = GroupLabelButton
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.GroupLabels(GroupNum).TxT, StringTable.ReadString(49713) & GroupNum.ToString() & StringTable.ReadString(49767), _formType)
                     GroupLabelButton = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button2.Name
-                    _dataCount = 26
+                    _ghostAction = 26
                     Btn = Button2
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), _formType)
                     Button2 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button6.Name
-                    _dataCount = 27
+                    _ghostAction = 27
                     ' List rows map through _vLabIndexMap to VLab indices, and row r reads entry r
                     ' + 1. VLab(0) has its own buttons.
                     Dim LabNum As Integer = _vLabIndexMap(GetCheckedListBox20().SelectedIndex + 1)
@@ -442,19 +442,19 @@ Partial Public NotInheritable Class DblDendroFrm
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.ValueLabels2(LabNum).TxT, StringTable.ReadString(50023) & LabNum.ToString() & StringTable.ReadString(49767), _formType)
                     Button62 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button1.Name
-                    _dataCount = 28
+                    _ghostAction = 28
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), _dendroStructure.Legend.ValueLabels2(0).TxT, _formType)
                 Case Button5.Name
-                    _dataCount = 29
+                    _ghostAction = 29
                     Dim LabNum As Integer = _vLabIndexMap(GetCheckedListBox20().SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & LabNum.ToString() & StringTable.ReadString(49740), _dendroStructure.Legend.ValueLabels2(LabNum).TxT, _formType)
                 Case Button4.Name
-                    _dataCount = 30
+                    _ghostAction = 30
                     Btn = Button4
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), _formType)
                     Button4 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button8.Name
-                    _dataCount = 31
+                    _ghostAction = 31
                     ' List rows map through _rowClusterIds to SLab indices, and row r reads entry
                     ' r + 1. SLab(0) has its own buttons.
                     Dim SymNum As Integer = _rowClusterIds(GetCheckedListBox19().SelectedIndex + 1)
@@ -462,132 +462,132 @@ Partial Public NotInheritable Class DblDendroFrm
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.SymbolLabels(SymNum).TxT, StringTable.ReadString(50216) & SymNum.ToString() & StringTable.ReadString(49767), _formType)
                     Button8 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button3.Name
-                    _dataCount = 32
+                    _ghostAction = 32
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), _dendroStructure.Legend.SymbolLabels(0).TxT, _formType)
                 Case Button7.Name
-                    _dataCount = 33
+                    _ghostAction = 33
                     Dim SymNum As Integer = _rowClusterIds(GetCheckedListBox19().SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & SymNum.ToString() & StringTable.ReadString(49740), _dendroStructure.Legend.SymbolLabels(SymNum).TxT, _formType)
                 Case Button312.Name
-                    _dataCount = 35
+                    _ghostAction = 35
                     Dim GroupNum As Integer = _dendroStructure.Legend.GroupOrder(GetCheckedListBox21().SelectedIndex + 1)
                     Btn = Button312
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.GroupLabels(GroupNum).Title, StringTable.ReadString(50322), _formType)
                     Button31 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button30.Name
-                    _dataCount = 36
+                    _ghostAction = 36
                     Dim GroupNum As Integer = _dendroStructure.Legend.GroupOrder(GetCheckedListBox21().SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupNum.ToString() & StringTable.ReadString(50403), _dendroStructure.Legend.GroupLabels(GroupNum).Title, _formType)
                 Case GetButton34().Name
-                    _dataCount = 39
+                    _ghostAction = 39
                     Dim LabNum As Integer = _vLabIndexMap(GetCheckedListBox20().SelectedIndex + 1)
                     Btn = GetButton34()
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.ValueLabels2(LabNum).Title, StringTable.ReadString(50526), _formType)
                     Button34 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button33.Name
-                    _dataCount = 40
+                    _ghostAction = 40
                     Dim LabNum As Integer = _vLabIndexMap(GetCheckedListBox20().SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) & LabNum.ToString() & StringTable.ReadString(50403), _dendroStructure.Legend.ValueLabels2(LabNum).Title, _formType)
                 Case Button392.Name
-                    _dataCount = 41
+                    _ghostAction = 41
                     Dim SymNum As Integer = _rowClusterIds(GetCheckedListBox19().SelectedIndex + 1)
                     Btn = GetButton34()
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.Legend.SymbolLabels(SymNum).Title, StringTable.ReadString(50526), _formType)
                     Button34 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button38.Name
-                    _dataCount = 42
+                    _ghostAction = 42
                     Dim SymNum As Integer = _rowClusterIds(GetCheckedListBox19().SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & SymNum.ToString() & StringTable.ReadString(50403), _dendroStructure.Legend.SymbolLabels(SymNum).Title, _formType)
                 Case Button382.Name
-                    _dataCount = 201
+                    _ghostAction = 201
                     Btn = Button382
                     ' The sixth argument to EditTickmarks is 0 for axes 0 and 1 and 1 for axes 2
                     ' and 3.
                     AxisHelper.EditTickmarks(0, Btn, _dendroStructure.Axis(0).Line, _dendroStructure.Axis(0).TickMajor, StringTable.ReadString(151359), 0, _formType)
                     Button38 = CType(Btn, RenlevoControls.ButtonNC)
                 Case ButtonNc3.Name
-                    _dataCount = 202
+                    _ghostAction = 202
                     Btn = ButtonNc3
                     AxisHelper.EditTickmarks(0, Btn, _dendroStructure.Axis(0).Line, _dendroStructure.Axis(0).TickMinor, StringTable.ReadString(87872), 0, _formType)
                     ButtonNc3 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button1.Name
-                    _dataCount = 203
+                    _ghostAction = 203
                     Btn = Button1
                     AxisHelper.EditTickmarks(0, Btn, _dendroStructure.Axis(1).Line, _dendroStructure.Axis(1).TickMajor, StringTable.ReadString(87943), 0, _formType)
                     Button1 = CType(Btn, RenlevoControls.ButtonNC)
                 Case ButtonNC1.Name
-                    _dataCount = 204
+                    _ghostAction = 204
                     Btn = ButtonNC1
                     AxisHelper.EditTickmarks(0, Btn, _dendroStructure.Axis(1).Line, _dendroStructure.Axis(1).TickMinor, StringTable.ReadString(88014), 0, _formType)
                     ButtonNC1 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button2.Name
-                    _dataCount = 205
+                    _ghostAction = 205
                     Btn = Button2
                     AxisHelper.EditTickmarks(0, Btn, _dendroStructure.Axis(2).Line, _dendroStructure.Axis(2).TickMajor, StringTable.ReadString(88085), 1, _formType)
                     Button2 = CType(Btn, RenlevoControls.ButtonNC)
                 Case ButtonNc16.Name
-                    _dataCount = 207
+                    _ghostAction = 207
                     Btn = ButtonNc16
                     AxisHelper.EditTickmarks(0, Btn, _dendroStructure.Axis(3).Line, _dendroStructure.Axis(3).TickMajor, StringTable.ReadString(151420), 1, _formType)
                     ButtonNc16 = CType(Btn, RenlevoControls.ButtonNC)
                 Case ButtonNc7.Name
-                    _dataCount = 209
+                    _ghostAction = 209
                     AxisHelper.EditNumberFormat(StringTable.ReadString(151471), _dendroStructure.Axis(3).Ref.Format, _formType)
                 Case Button05.Name
-                    _dataCount = 210
+                    _ghostAction = 210
                     AxisHelper.EditNumberFormat(StringTable.ReadString(151526), _dendroStructure.Axis(0).Ref.Format, _formType)
                 Case GetButtonNC6().Name
-                    _dataCount = 217
+                    _ghostAction = 217
                     ' Axes 2 and 3 are edited as a pair with _dendroLeafCount and
                     ' _minorAxis23Used. Axes 0 and 1 (below) are paired with _clusterCount and
                     ' _minorAxis01Used.
                     AxisHelper.EditAxisGrids(_dendroStructure.Axis(2), _dendroStructure.Axis(3), _dendroLeafCount, _minorAxis23Used, StringTable.ReadString(151591), _formType, False)
                 ' Either of these two buttons opens the same range editor.
                 Case GetButton042().Name, GetButtonNC2().Name
-                    _dataCount = 218
+                    _ghostAction = 218
                     AxisHelper.EditAxisGrids(_dendroStructure.Axis(0), _dendroStructure.Axis(1), _clusterCount, _minorAxis01Used, StringTable.ReadString(151670), _formType, False)
                 ' The Cancel and OK branches open the same dialog on Meta and differ only in the
                 ' code stored. Both still lead to a redraw.
                 Case CancelButton.Name
-                    _dataCount = 219
+                    _ghostAction = 219
                     PlotFormFactory.ShowAxisExtendDialog(_dendroStructure.Meta, StringTable.ReadString(51528), _formType)
                 Case OkButton.Name
-                    _dataCount = 220
+                    _ghostAction = 220
                     PlotFormFactory.ShowAxisExtendDialog(_dendroStructure.Meta, StringTable.ReadString(51528), _formType)
                 Case Button16.Name
-                    _dataCount = 321
+                    _ghostAction = 321
                     Btn = Button16
                     ' Comments are addressed as list row + 1.
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.Labs.Comments(GetCheckedListBox25().SelectedIndex + 1), StringTable.ReadString(51897), _formType)
                     Button17 = CType(Btn, RenlevoControls.ButtonNC)
                 Case Button01.Name
-                    _dataCount = 330
+                    _ghostAction = 330
                     Btn = Button01
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.GL.Title, StringTable.ReadString(151759), _formType)
                     Button01 = CType(Btn, RenlevoControls.ButtonNC)
                 Case ButtonNc36.Name
-                    _dataCount = 331
+                    _ghostAction = 331
                     Btn = ButtonNc36
                     AxisHelper.EditTextFormat(Btn, _dendroStructure.GL.Label, StringTable.ReadString(151846), _formType)
                     ButtonNc36 = CType(Btn, RenlevoControls.ButtonNC)
                 Case ButtonNc31.Name
-                    _dataCount = 332
+                    _ghostAction = 332
                     AxisHelper.EditNumberFormat(StringTable.ReadString(151933), _dendroStructure.GL.LabelFormat, _formType)
                 Case ButtonNc5.Name
-                    _dataCount = 557
+                    _ghostAction = 557
                     AxisHelper.ShowLineFormDialog(StringTable.ReadString(151988), _dendroStructure.Parms.ClusterLineRows.Line, _dendroStructure.Parms.ClusterLineRows.LineAddEnds, _formType)
                 Case Button03.Name
-                    _dataCount = 567
+                    _ghostAction = 567
                     AxisHelper.ShowLineFormDialog(StringTable.ReadString(152065), _dendroStructure.Parms.ClusterLineVars.Line, _dendroStructure.Parms.ClusterLineVars.LineAddEnds, _formType)
                 Case ButtonNc4.Name
-                    _dataCount = 560
+                    _ghostAction = 560
                     ' The fill groups are built from the row cluster line, and the vars fill below
                     ' uses the vars cluster line. Each fill pairs with the cluster line of the
                     ' same direction.
                     AxisHelper.ShowFillDialog(StringTable.ReadString(152152), _dendroStructure.Parms.ClusterFillRows, True, StringTable.ReadString(152229) _
                         , Enums._SourceType.Lines, AxisHelper.ConvertToFillGroups(_dendroStructure.Parms.ClusterLineRows.Line), _formType, False)
                 Case Button02.Name
-                    _dataCount = 570
+                    _ghostAction = 570
                     AxisHelper.ShowFillDialog(StringTable.ReadString(152260), _dendroStructure.Parms.ClusterFillVars, True, StringTable.ReadString(152229) _
                         , Enums._SourceType.Lines, AxisHelper.ConvertToFillGroups(_dendroStructure.Parms.ClusterLineVars.Line), _formType, False)
                 Case AddLineButton.Name
@@ -795,13 +795,13 @@ Partial Public NotInheritable Class DblDendroFrm
                 ' This only marks _exDirty; Changed stays set, so a redraw still starts.
                 Case CopyButton.Name
                     _exDirty = 1
-                ' Unmatched buttons reset _dataCount to 0 and still trigger a redraw. The cast
+                ' Unmatched buttons reset _ghostAction to 0 and still trigger a redraw. The cast
                 ' throws if the sender is not a ButtonNC.
                 Case Else
                     Dim ClickedButton As RenlevoControls.ButtonNC = CType(d, RenlevoControls.ButtonNC)
                     Dim ButtonName As String = ClickedButton.Name
                     Dim Index As Integer = 0
-                    _dataCount = 0
+                    _ghostAction = 0
             End Select
             ' There is one redraw per click, started after the edit or reorder has been written
             ' into _dendroStructure.

@@ -22,7 +22,7 @@ Partial Public NotInheritable Class DblDendroFrm
 			number = GetCheckedListBox24.SelectedIndex + 1
 			' 46 and 47 tell the background work which symbol button started it; _heatmapRowCount
 			' carries the group or trailing number.
-			_dataCount = 46
+			_ghostAction = 46
 			_heatmapRowCount = number
 			PlotRenderer3.EditSymbol(_dendroStructure.ExtraSymbols.Group(number), StringTable.ReadString(56079) & number.ToString, _formType)
 			PlotFormFactory.DrawSymbolImage(3, _dendroStructure.ExtraSymbols.Group(number), GetSplitButton54.Image)
@@ -34,7 +34,7 @@ Partial Public NotInheritable Class DblDendroFrm
 			Else
 				label = StringTable.ReadString(89408) & j.ToString
 			End If
-			_dataCount = 47
+			_ghostAction = 47
 			_heatmapRowCount = j
 		End If
 

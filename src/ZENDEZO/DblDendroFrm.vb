@@ -882,7 +882,7 @@ Partial Public NotInheritable Class DblDendroFrm
    ''' case, while calling a member such as Length on the unset value throws.
    ''' </summary>
    Friend _fileName As String
-   Private _dataCount As Integer
+   Private _ghostAction As Integer
    Friend _plotWidth As Integer
    ''' <summary>
    ''' As with every Friend field here, the value can be replaced from elsewhere in the assembly

@@ -17,14 +17,14 @@ Partial Class HistogramFrm
 
     ''' <summary>
     ''' Puts back the saved original of the one chart element whose edit was cancelled, then redraws
-    ''' the preview. _intSetting3 picks the element, and the matching saved field
+    ''' the preview. _ghostAction picks the element, and the matching saved field
     ''' (_textLineStructure, _fillStructure, _lineGroupsStructure, _tickmarkStructure and so on)
     ''' must already hold that element's settings from when the edit began. Only one element is
     ''' covered at a time, because each kind of setting has a single saved slot.
     ''' </summary>
     Sub GhostReset()
         ' A value with no matching case restores nothing, but the preview is still redrawn.
-        Select Case Me._intSetting3
+        Select Case Me._ghostAction
             Case GhostActions_Enum.LAB1
                 ' Title index mapping used throughout: G is slot 0, GS is slot 1, the plain label
                 ' is slot 2 and S is slot 3. For example, LAB2S writes Title2(3).

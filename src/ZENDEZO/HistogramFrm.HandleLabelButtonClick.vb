@@ -23,128 +23,128 @@ Partial Public Class HistogramFrm
 		
 		Select Case ButtonName
 			Case NcButton9.Name
-				' _intSetting3 records which editor was opened. Text-line editors use 101 to 118,
+				' _ghostAction records which editor was opened. Text-line editors use 101 to 118,
 				' text-button editors 1 to 40, tick marks 201 to 208, axes 217 to 220, formats 230
 				' to 233, and borders and comments 314 to 321.
-				_intSetting3 = 101 : Reporting.AxisHelper.EditTextLine(2, 0, Reporting.ResourceStrings.ReadString(47473), _histogram.Labs.Title1(2), _formTypeCode)
+				_ghostAction = 101 : Reporting.AxisHelper.EditTextLine(2, 0, Reporting.ResourceStrings.ReadString(47473), _histogram.Labs.Title1(2), _formTypeCode)
 			Case Button3.Name
-				_intSetting3 = 102 : Reporting.AxisHelper.EditTextLine(2, 0, Reporting.ResourceStrings.ReadString(47510), _histogram.Labs.Title2(2), _formTypeCode)
+				_ghostAction = 102 : Reporting.AxisHelper.EditTextLine(2, 0, Reporting.ResourceStrings.ReadString(47510), _histogram.Labs.Title2(2), _formTypeCode)
 			Case Button5.Name
-				_intSetting3 = 103 : Reporting.AxisHelper.EditTextLine(3, 0, Reporting.ResourceStrings.ReadString(47547), _histogram.Labs.Title1(3), _formTypeCode)
+				_ghostAction = 103 : Reporting.AxisHelper.EditTextLine(3, 0, Reporting.ResourceStrings.ReadString(47547), _histogram.Labs.Title1(3), _formTypeCode)
 			Case Button14.Name
-				_intSetting3 = 104 : Reporting.AxisHelper.EditTextLine(3, 0, Reporting.ResourceStrings.ReadString(47590), _histogram.Labs.Title2(3), _formTypeCode)
+				_ghostAction = 104 : Reporting.AxisHelper.EditTextLine(3, 0, Reporting.ResourceStrings.ReadString(47590), _histogram.Labs.Title2(3), _formTypeCode)
 				
 			Case NcButton5.Name
-				_intSetting3 = 105 : Reporting.AxisHelper.EditTextLine(0, 1, Reporting.ResourceStrings.ReadString(47633), _histogram.Labs.Title1(0), _formTypeCode)
+				_ghostAction = 105 : Reporting.AxisHelper.EditTextLine(0, 1, Reporting.ResourceStrings.ReadString(47633), _histogram.Labs.Title1(0), _formTypeCode)
 			Case NcButton7.Name
-				_intSetting3 = 106 : Reporting.AxisHelper.EditTextLine(0, 1, Reporting.ResourceStrings.ReadString(47672), _histogram.Labs.Title2(0), _formTypeCode)
+				_ghostAction = 106 : Reporting.AxisHelper.EditTextLine(0, 1, Reporting.ResourceStrings.ReadString(47672), _histogram.Labs.Title2(0), _formTypeCode)
 			Case NcButton3.Name
-				_intSetting3 = 107 : Reporting.AxisHelper.EditTextLine(1, 1, Reporting.ResourceStrings.ReadString(47711), _histogram.Labs.Title1(1), _formTypeCode)
+				_ghostAction = 107 : Reporting.AxisHelper.EditTextLine(1, 1, Reporting.ResourceStrings.ReadString(47711), _histogram.Labs.Title1(1), _formTypeCode)
 			Case NcButton1.Name
-				_intSetting3 = 108 : Reporting.AxisHelper.EditTextLine(1, 1, Reporting.ResourceStrings.ReadString(47752), _histogram.Labs.Title2(1), _formTypeCode)
+				_ghostAction = 108 : Reporting.AxisHelper.EditTextLine(1, 1, Reporting.ResourceStrings.ReadString(47752), _histogram.Labs.Title2(1), _formTypeCode)
 				
 			Case Button26.Name
-				_intSetting3 = 109 : Reporting.AxisHelper.EditTextLine(0, 2, Reporting.ResourceStrings.ReadString(47793), _histogram.Axis(0).Label, _formTypeCode)
+				_ghostAction = 109 : Reporting.AxisHelper.EditTextLine(0, 2, Reporting.ResourceStrings.ReadString(47793), _histogram.Axis(0).Label, _formTypeCode)
 			Case Button21.Name
-				_intSetting3 = 110 : Reporting.AxisHelper.EditTextLine(1, 2, Reporting.ResourceStrings.ReadString(47838), _histogram.Axis(1).Label, _formTypeCode)
+				_ghostAction = 110 : Reporting.AxisHelper.EditTextLine(1, 2, Reporting.ResourceStrings.ReadString(47838), _histogram.Axis(1).Label, _formTypeCode)
 				
 			Case Button3.Name
-				_intSetting3 = 111 : Reporting.AxisHelper.EditTextLine(2, 0, Reporting.ResourceStrings.ReadString(47885), _histogram.Axis(2).Label, _formTypeCode)
+				_ghostAction = 111 : Reporting.AxisHelper.EditTextLine(2, 0, Reporting.ResourceStrings.ReadString(47885), _histogram.Axis(2).Label, _formTypeCode)
 			Case Button1.Name
-				_intSetting3 = 112 : Reporting.AxisHelper.EditTextLine(3, 0, Reporting.ResourceStrings.ReadString(47928), _histogram.Axis(3).Label, _formTypeCode)
+				_ghostAction = 112 : Reporting.AxisHelper.EditTextLine(3, 0, Reporting.ResourceStrings.ReadString(47928), _histogram.Axis(3).Label, _formTypeCode)
 				
 			Case Button10.Name
-				_intSetting3 = 113 : Reporting.AxisHelper.EditTextLine(0, 13, Reporting.ResourceStrings.ReadString(47977), _histogram.Axis(0).Ref.Label, _formTypeCode)
+				_ghostAction = 113 : Reporting.AxisHelper.EditTextLine(0, 13, Reporting.ResourceStrings.ReadString(47977), _histogram.Axis(0).Ref.Label, _formTypeCode)
 			Case Button13.Name
-				_intSetting3 = 114 : Reporting.AxisHelper.EditTextLine(1, 13, Reporting.ResourceStrings.ReadString(48032), _histogram.Axis(1).Ref.Label, _formTypeCode)
+				_ghostAction = 114 : Reporting.AxisHelper.EditTextLine(1, 13, Reporting.ResourceStrings.ReadString(48032), _histogram.Axis(1).Ref.Label, _formTypeCode)
 			Case Button11.Name
-				_intSetting3 = 115 : Reporting.AxisHelper.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(48089), _histogram.Axis(2).Ref.Label, _formTypeCode)
+				_ghostAction = 115 : Reporting.AxisHelper.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(48089), _histogram.Axis(2).Ref.Label, _formTypeCode)
 			Case Button142.Name
-				_intSetting3 = 116 : Reporting.AxisHelper.EditTextLine(3, 3, Reporting.ResourceStrings.ReadString(48142), _histogram.Axis(3).Ref.Label, _formTypeCode)
+				_ghostAction = 116 : Reporting.AxisHelper.EditTextLine(3, 3, Reporting.ResourceStrings.ReadString(48142), _histogram.Axis(3).Ref.Label, _formTypeCode)
 				
 			Case ButtonNc40.Name
-				_intSetting3 = 117 : Reporting.AxisHelper.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(48201), _histogram.Legend.Label, _formTypeCode)
+				_ghostAction = 117 : Reporting.AxisHelper.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(48201), _histogram.Legend.Label, _formTypeCode)
 			Case ButtonNc45.Name
-				_intSetting3 = 118 : Reporting.AxisHelper.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(48244), _histogram.Legend.Label2, _formTypeCode)
+				_ghostAction = 118 : Reporting.AxisHelper.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(48244), _histogram.Legend.Label2, _formTypeCode)
 				
 			Case NcButton10.Name
-				_intSetting3 = 1
+				_ghostAction = 1
 				Reporting.AxisHelper.EditTextFormat(NcButton10, _histogram.Labs.Title1(2), Reporting.ResourceStrings.ReadString(48287), _formTypeCode)
 				
 			Case GetButton4.Name
-				_intSetting3 = 2
+				_ghostAction = 2
 				Reporting.AxisHelper.EditTextFormat(GetButton4, _histogram.Labs.Title2(2), Reporting.ResourceStrings.ReadString(48354), _formTypeCode)
 				
 			Case GetButton62.Name
-				_intSetting3 = 3
+				_ghostAction = 3
 				Reporting.AxisHelper.EditTextFormat(GetButton62, _histogram.Labs.Title1(3), Reporting.ResourceStrings.ReadString(48421), _formTypeCode)
 				
 			Case GetButton2.Name
-				_intSetting3 = 4
+				_ghostAction = 4
 				Reporting.AxisHelper.EditTextFormat(GetButton2, _histogram.Labs.Title2(3), Reporting.ResourceStrings.ReadString(48494), _formTypeCode)
 				
 			Case NcButton6.Name
-				_intSetting3 = 5
+				_ghostAction = 5
 				Reporting.AxisHelper.EditTextFormat(NcButton6, _histogram.Labs.Title1(0), Reporting.ResourceStrings.ReadString(48567), _formTypeCode)
 				
 			Case NcButton8.Name
-				_intSetting3 = 6
+				_ghostAction = 6
 				Reporting.AxisHelper.EditTextFormat(NcButton8, _histogram.Labs.Title2(0), Reporting.ResourceStrings.ReadString(48636), _formTypeCode)
 				
 			Case NcButton4.Name
-				_intSetting3 = 7
+				_ghostAction = 7
 				Reporting.AxisHelper.EditTextFormat(NcButton4, _histogram.Labs.Title1(1), Reporting.ResourceStrings.ReadString(48705), _formTypeCode)
 				
 			Case NcButton2.Name
-				_intSetting3 = 8
+				_ghostAction = 8
 				Reporting.AxisHelper.EditTextFormat(NcButton2, _histogram.Labs.Title2(1), Reporting.ResourceStrings.ReadString(48776), _formTypeCode)
 				
 			Case GetButtonNc42.Name
-				_intSetting3 = 9
+				_ghostAction = 9
 				Reporting.AxisHelper.EditTextFormat(GetButtonNc42, _histogram.Legend.Label, Reporting.ResourceStrings.ReadString(48847), _formTypeCode)
 				
 			Case GetButtonNc47.Name
-				_intSetting3 = 34
+				_ghostAction = 34
 				Reporting.AxisHelper.EditTextFormat(GetButtonNc47, _histogram.Legend.Label2, Reporting.ResourceStrings.ReadString(48910), _formTypeCode)
 				
 			Case Button11.Name
-				_intSetting3 = 10
+				_ghostAction = 10
 				Reporting.AxisHelper.EditTextFormat(Button11, _histogram.Axis(0).Ref.Label, Reporting.ResourceStrings.ReadString(48973), _formTypeCode)
 				
 			Case Button14.Name
-				_intSetting3 = 11
+				_ghostAction = 11
 				Reporting.AxisHelper.EditTextFormat(Button14, _histogram.Axis(1).Ref.Label, Reporting.ResourceStrings.ReadString(49048), _formTypeCode)
 				
 			Case GetButton12.Name
-				_intSetting3 = 12
+				_ghostAction = 12
 				Reporting.AxisHelper.EditTextFormat(GetButton12, _histogram.Axis(2).Ref.Label, Reporting.ResourceStrings.ReadString(49125), _formTypeCode)
 				
 			Case GetButton15.Name
-				_intSetting3 = 13
+				_ghostAction = 13
 				Reporting.AxisHelper.EditTextFormat(GetButton15, _histogram.Axis(3).Ref.Label, Reporting.ResourceStrings.ReadString(49198), _formTypeCode)
 				
 			Case GetButton28.Name
-				_intSetting3 = 14
+				_ghostAction = 14
 				Reporting.AxisHelper.EditTextFormat(GetButton28, _histogram.Axis(0).Label, Reporting.ResourceStrings.ReadString(49277), _formTypeCode)
 				
 			Case GetButton232.Name
-				_intSetting3 = 15
+				_ghostAction = 15
 				Reporting.AxisHelper.EditTextFormat(GetButton232, _histogram.Axis(1).Label, Reporting.ResourceStrings.ReadString(49352), _formTypeCode)
 				
 			Case Button4.Name
-				_intSetting3 = 16
+				_ghostAction = 16
 				Reporting.AxisHelper.EditTextFormat(Button4, _histogram.Axis(2).Label, Reporting.ResourceStrings.ReadString(49429), _formTypeCode)
 				
 			Case Button2.Name
-				_intSetting3 = 17
+				_ghostAction = 17
 				Reporting.AxisHelper.EditTextFormat(Button2, _histogram.Axis(3).Label, Reporting.ResourceStrings.ReadString(49502), _formTypeCode)
 				
 			Case GetButtonControl30.Name
-				_intSetting3 = 22
+				_ghostAction = 22
 				Reporting.AxisHelper.EditTextFormat(GetButtonControl30, _histogram.Legend.TextLabels(0).TxT, Reporting.ResourceStrings.ReadString(206251), _formTypeCode)
 				
 			Case GetButton6.Name
-				_intSetting3 = 23
+				_ghostAction = 23
 				' Checked-list positions are zero-based, while _tLabIndexes is read from index 1.
 				' Position 0 therefore maps through _tLabIndexes(1). With nothing selected,
 				' SelectedIndex is -1 and entry 0 is read.
@@ -152,133 +152,133 @@ Partial Public Class HistogramFrm
 				Reporting.AxisHelper.EditTextFormat(GetButton6, _histogram.Legend.TextLabels(i).TxT, Reporting.ResourceStrings.ReadString(206346) & _stringArray4(i) & Reporting.ResourceStrings.ReadString(49844), _formTypeCode)
 				
 			Case ButtonControl28.Name
-				_intSetting3 = 24
+				_ghostAction = 24
 				Reporting.AxisHelper.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(206389), _histogram.Legend.TextLabels(0).TxT, _formTypeCode)
 				
 			Case Button52.Name
-				_intSetting3 = 25
+				_ghostAction = 25
 				j = _tLabIndexes(GetCheckedListBox1.SelectedIndex + 1)
 				Reporting.AxisHelper.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(206346) & _stringArray4(j) & Reporting.ResourceStrings.ReadString(49903), _histogram.Legend.TextLabels(j).TxT, _formTypeCode)
 				
 			Case GetButtonNC2.Name
-				_intSetting3 = 26
+				_ghostAction = 26
 				Reporting.AxisHelper.EditTextFormat(GetButtonNC2, _histogram.Legend.ValueLabels2(0).TxT, Reporting.ResourceStrings.ReadString(49932), _formTypeCode)
 				
 			Case GetButtonControl78.Name
-				_intSetting3 = 27
+				_ghostAction = 27
 				' The value-label list maps through _vLabIndexes in the same way. The prompt shows
 				' the mapped index m, not the list position.
 				m = _vLabIndexes(GetCheckedListBoxControl40.SelectedIndex + 1)
 				Reporting.AxisHelper.EditTextFormat(GetButtonControl78, _histogram.Legend.ValueLabels2(m).TxT, Reporting.ResourceStrings.ReadString(50023) & m.ToString & Reporting.ResourceStrings.ReadString(49767), _formTypeCode)
 				
 			Case ButtonNC1.Name
-				_intSetting3 = 28
+				_ghostAction = 28
 				Reporting.AxisHelper.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(50060), _histogram.Legend.ValueLabels2(0).TxT, _formTypeCode)
 				
 			Case ButtonControl74.Name
-				_intSetting3 = 29
+				_ghostAction = 29
 				n = _vLabIndexes(GetCheckedListBoxControl40.SelectedIndex + 1)
 				Reporting.AxisHelper.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(50023) & n.ToString & Reporting.ResourceStrings.ReadString(49740), _histogram.Legend.ValueLabels2(n).TxT, _formTypeCode)
 				
 			Case GetButton42.Name
-				_intSetting3 = 37
+				_ghostAction = 37
 				o = _tLabIndexes(GetCheckedListBox1.SelectedIndex + 1)
 				Reporting.AxisHelper.EditTextFormat(GetButton42, _histogram.Legend.TextLabels(o).Title, Reporting.ResourceStrings.ReadString(50430), _formTypeCode)
 				
 			Case Button32.Name
-				_intSetting3 = 38
+				_ghostAction = 38
 				r = _tLabIndexes(GetCheckedListBox1.SelectedIndex + 1)
 				Reporting.AxisHelper.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(206454) & r.ToString & Reporting.ResourceStrings.ReadString(50403), _histogram.Legend.TextLabels(r).Title, _formTypeCode)
 				
 			Case GetButtonControl48.Name
-				_intSetting3 = 39
+				_ghostAction = 39
 				x = _vLabIndexes(GetCheckedListBoxControl40.SelectedIndex + 1)
 				Reporting.AxisHelper.EditTextFormat(GetButtonControl48, _histogram.Legend.ValueLabels2(x).Title, Reporting.ResourceStrings.ReadString(50526), _formTypeCode)
 				
 			Case ButtonControl46.Name
-				_intSetting3 = 40
+				_ghostAction = 40
 				y = _vLabIndexes(GetCheckedListBoxControl40.SelectedIndex + 1)
 				Reporting.AxisHelper.EditTextLine(2, 3, Reporting.ResourceStrings.ReadString(50619) & y.ToString & Reporting.ResourceStrings.ReadString(50403), _histogram.Legend.ValueLabels2(y).Title, _formTypeCode)
 				
 			Case GetButton01.Name
-				_intSetting3 = 201
+				_ghostAction = 201
 				Reporting.AxisHelper.EditTickmarks(0, GetButton01, _histogram.Axis(0).Line, _histogram.Axis(0).TickMajor, Reporting.ResourceStrings.ReadString(50646), 0, _formTypeCode)
 				
 			Case Button8.Name
-				_intSetting3 = 202
+				_ghostAction = 202
 				Reporting.AxisHelper.EditTickmarks(0, Button8, _histogram.Axis(0).Line, _histogram.Axis(0).TickMinor, Reporting.ResourceStrings.ReadString(50695), 0, _formTypeCode)
 				
 			Case Button12.Name
-				_intSetting3 = 203
+				_ghostAction = 203
 				Reporting.AxisHelper.EditTickmarks(0, Button12, _histogram.Axis(1).Line, _histogram.Axis(1).TickMajor, Reporting.ResourceStrings.ReadString(50744), 0, _formTypeCode)
 				
 			Case Button6.Name
-				_intSetting3 = 204
+				_ghostAction = 204
 				Reporting.AxisHelper.EditTickmarks(0, Button6, _histogram.Axis(1).Line, _histogram.Axis(1).TickMinor, Reporting.ResourceStrings.ReadString(50795), 0, _formTypeCode)
 				
 			Case GetButton13.Name
-				_intSetting3 = 205
+				_ghostAction = 205
 				Reporting.AxisHelper.EditTickmarks(0, GetButton13, _histogram.Axis(2).Line, _histogram.Axis(2).TickMajor, Reporting.ResourceStrings.ReadString(50846), 1, _formTypeCode)
 				
 			Case GetButton9.Name
-				_intSetting3 = 206
+				_ghostAction = 206
 				Reporting.AxisHelper.EditTickmarks(0, GetButton9, _histogram.Axis(2).Line, _histogram.Axis(2).TickMinor, Reporting.ResourceStrings.ReadString(50893), 1, _formTypeCode)
 				
 			Case GetButton16.Name
-				_intSetting3 = 207
+				_ghostAction = 207
 				Reporting.AxisHelper.EditTickmarks(0, GetButton16, _histogram.Axis(3).Line, _histogram.Axis(3).TickMajor, Reporting.ResourceStrings.ReadString(50940), 1, _formTypeCode)
 				
 			Case GetButton8.Name
-				_intSetting3 = 208
+				_ghostAction = 208
 				Reporting.AxisHelper.EditTickmarks(0, GetButton8, _histogram.Axis(3).Line, _histogram.Axis(3).TickMinor, Reporting.ResourceStrings.ReadString(50993), 1, _formTypeCode)
 				
 			' Either button opens one editor that covers axes 2 and 3 together.
 			Case GetButton10.Name, GetButton7.Name
-				_intSetting3 = 217
+				_ghostAction = 217
 				Reporting.HistogramAxis.ShowAxisEditor(_histogram.Axis(2), _histogram.Axis(3), _histogram.HistoParameters, _hasAxis23Major, _hasAxis23Minor, Reporting.ResourceStrings.ReadString(51398), _formTypeCode)
 				
 			Case Button9.Name, Button7.Name
-				_intSetting3 = 218
+				_ghostAction = 218
 				Reporting.AxisHelper.EditAxisGrids(_histogram.Axis(0), _histogram.Axis(1), _hasAxis01Major, _hasAxis01Minor, Reporting.ResourceStrings.ReadString(51463), _formTypeCode, False)
 				
 			Case Button5.Name
-				_intSetting3 = 219
+				_ghostAction = 219
 				Reporting.PlotFormFactory.ShowAxisExtendDialog(_histogram.Meta, Reporting.ResourceStrings.ReadString(51528), _formTypeCode)
 				
 			' Opens the same dialog as Button5 but records 220 instead of 219.
 			Case Button38.Name
-				_intSetting3 = 220
+				_ghostAction = 220
 				Reporting.PlotFormFactory.ShowAxisExtendDialog(_histogram.Meta, Reporting.ResourceStrings.ReadString(51528), _formTypeCode)
 				
 			Case LeftRefLabFormat.Name
-				_intSetting3 = 230
+				_ghostAction = 230
 				Reporting.AxisHelper.EditNumberFormat(Reporting.ResourceStrings.ReadString(51553), _histogram.Axis(0).Ref.Format, _formTypeCode)
 				
 			Case RightRefLabFormat.Name
-				_intSetting3 = 231
+				_ghostAction = 231
 				Reporting.AxisHelper.EditNumberFormat(Reporting.ResourceStrings.ReadString(51586), _histogram.Axis(1).Ref.Format, _formTypeCode)
 				
 			Case TopRefLabFormat.Name
-				_intSetting3 = 232
+				_ghostAction = 232
 				Reporting.AxisHelper.EditNumberFormat(Reporting.ResourceStrings.ReadString(51621), _histogram.Axis(2).Ref.Format, _formTypeCode)
 				
 			Case BottomRefLabFormat.Name
-				_intSetting3 = 233
+				_ghostAction = 233
 				Reporting.AxisHelper.EditNumberFormat(Reporting.ResourceStrings.ReadString(51652), _histogram.Axis(3).Ref.Format, _formTypeCode)
 				
 			Case GetButton22.Name
-				_intSetting3 = 314
+				_ghostAction = 314
 				' WhoOpenedMe is reset to 0 before each border editor opened from this window.
 				_histogram.BorderBoxHort.WhoOpenedMe = 0
 				Reporting.PlotRenderer3.EditBorderBoxPlot(Reporting.ResourceStrings.ReadString(51720), GetButton22, _histogram.BorderBoxHort, _formTypeCode)
 				
 			Case GetButton20.Name
-				_intSetting3 = 316
+				_ghostAction = 316
 				_histogram.BorderDotHort.WhoOpenedMe = 0
 				Reporting.PlotRenderer3.EditBorderDotPlot(Reporting.ResourceStrings.ReadString(51782), GetButton20, _histogram.BorderDotHort, _formTypeCode)
 				
 			Case GetButton06.Name
-				_intSetting3 = 321
+				_ghostAction = 321
 				Reporting.AxisHelper.EditTextFormat(GetButton06, _histogram.Labs.Comments(GetCheckedListBox2.SelectedIndex + 1), Reporting.ResourceStrings.ReadString(206505), _formTypeCode)
 				
 			Case ButtonNC4.Name
@@ -436,12 +436,12 @@ Partial Public Class HistogramFrm
 				Reporting.PlotRenderer3.ShiftSelectedItems(3, _histogram.NumOrder, _histogram.Order, GetListBox24, Dynamic_Renamed)
 				
 			Case Button30.Name
-				' This only flags the groups as changed. _intSetting3 is left as it was, and the
+				' This only flags the groups as changed. _ghostAction is left as it was, and the
 				' redraw still runs.
 				_exGroupsChanged = 1
 			Case Else
-				' An unmatched button clears _intSetting3 but still triggers a redraw.
-				_intSetting3 = 0
+				' An unmatched button clears _ghostAction but still triggers a redraw.
+				_ghostAction = 0
 		End Select
 		
 		' Runs after every handled click unless a case set the flag to False.

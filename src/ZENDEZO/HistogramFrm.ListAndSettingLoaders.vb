@@ -10,25 +10,25 @@ Partial Class HistogramFrm
 
         ' Buttons are matched by Name. Any other sender sets no fill but still starts a redraw.
         If T = SplitButton43.Name Then
-            _intSetting3 = 44
+            _ghostAction = 44
             Reporting.PlotRenderer3.EditFill(SplitButton43, _histogram.PlotDataSet.BackgroundFill, _formTypeCode)
         ElseIf T = SplitButton35.Name Then
-            _intSetting3 = 45
+            _ghostAction = 45
             Reporting.PlotRenderer3.EditFill(SplitButton35, _histogram.PlotDataSet.InteriorFill, _formTypeCode)
         ElseIf T = SplitButton30.Name Then
-            _intSetting3 = 43
+            _ghostAction = 43
             Reporting.PlotRenderer3.EditFill(SplitButton30, _histogram.Legend.Fill, _formTypeCode)
         ElseIf T = SplitButton2.Name Then
-            _intSetting3 = 48
+            _ghostAction = 48
             Reporting.PlotRenderer3.EditFill(SplitButton2, _histogram.HistoParameters.Histo.FillG.Group(0).Fill, _formTypeCode)
         ElseIf T = SplitButton3.Name Then
-            _intSetting3 = 54
+            _ghostAction = 54
             Reporting.PlotRenderer3.EditFill(SplitButton3, _histogram.DTraceLine.FillG.Group(0).Fill, _formTypeCode)
         ElseIf T = SplitButton7.Name Then
-            _intSetting3 = 55
+            _ghostAction = 55
             Reporting.PlotRenderer3.EditFill(SplitButton7, _histogram.FreqPoly.FillG.Group(0).Fill, _formTypeCode)
         ElseIf T = SplitButton5.Name Then
-            _intSetting3 = 56
+            _ghostAction = 56
             Reporting.PlotRenderer3.EditFill(SplitButton5, _histogram.Normal.FillG.Group(0).Fill, _formTypeCode)
         End If
 

@@ -7,7 +7,7 @@ Partial Public NotInheritable Class HistogramFrm
 
    ''' <summary>
    ''' Opens the line-style dialog for whichever SplitButton raised the event. The button's name
-   ''' picks the target line and the code stored in _intSetting3, and the chart is redrawn
+   ''' picks the target line and the code stored in _ghostAction, and the chart is redrawn
    ''' afterwards.
    ''' </summary>
    Private Sub OnSettingsButtonClick(ByVal d As Object, ByVal e As EventArgs)
@@ -20,9 +20,9 @@ Partial Public NotInheritable Class HistogramFrm
       Select Case sName
          Case SkinButBorderHist.Name
 
-            ' Each case stores its own code in _intSetting3 before the dialog opens. Codes must
+            ' Each case stores its own code in _ghostAction before the dialog opens. Codes must
             ' stay distinct per button.
-            _intSetting3 = 49
+            _ghostAction = 49
             AxisHelper.ShowLineStyleDialog("Border for the Histogram : ", SkinButBorderHist,
                       _histogram.HistoParameters.Histo.Border.Line,
                       _histogram.HistoParameters.Histo.Border.LineAddEnds,
@@ -30,7 +30,7 @@ Partial Public NotInheritable Class HistogramFrm
 
          Case SkinButDTraceLine.Name
 
-            _intSetting3 = 50
+            _ghostAction = 50
             AxisHelper.ShowLineStyleDialog("DTrace Line : ", SkinButDTraceLine,
                      _histogram.DTraceLine.Border.Line,
                      _histogram.DTraceLine.Border.LineAddEnds,
@@ -38,7 +38,7 @@ Partial Public NotInheritable Class HistogramFrm
 
          Case SkinButFreqPoly.Name
 
-            _intSetting3 = 51
+            _ghostAction = 51
             AxisHelper.ShowLineStyleDialog("Frequency Polygon : ", SkinButFreqPoly,
                       _histogram.FreqPoly.Border.Line,
                       _histogram.FreqPoly.Border.LineAddEnds,
@@ -46,7 +46,7 @@ Partial Public NotInheritable Class HistogramFrm
 
          Case SkinButNormal.Name
 
-            _intSetting3 = 52
+            _ghostAction = 52
             AxisHelper.ShowLineStyleDialog("Normal Curve : ", SkinButNormal,
                      _histogram.Normal.Border.Line,
                      _histogram.Normal.Border.LineAddEnds,
@@ -54,7 +54,7 @@ Partial Public NotInheritable Class HistogramFrm
 
          Case SkinButMeanLineHort.Name   ' MeanLineHort
 
-            _intSetting3 = 53
+            _ghostAction = 53
             AxisHelper.ShowLineStyleDialog("Mean Line : ", SkinButMeanLineHort,
                       _histogram.MeanLineHort.Border.Line,
                       _histogram.MeanLineHort.Border.LineAddEnds,
@@ -62,31 +62,31 @@ Partial Public NotInheritable Class HistogramFrm
 
             '' Axis Parameters
          Case SkinButAxisX.Name ' X Axis Spine
-            _intSetting3 = 301
+            _ghostAction = 301
             AxisHelper.ShowLineStyleDialog("X Axis : ", SkinButAxisX,
                       _histogram.Axis(0).Line, _histogram.Axis(0).LineAddEnds,
                      _formTypeCode)
 
          Case SkinButAxisX2.Name ' X2 Axis Spine
-            _intSetting3 = 302
+            _ghostAction = 302
             AxisHelper.ShowLineStyleDialog("X2 Axis : ", SkinButAxisX2,
                       _histogram.Axis(1).Line, _histogram.Axis(1).LineAddEnds,
                       _formTypeCode)
 
          Case SkinButAxisY2.Name ' Y2 Axis Spine
-            _intSetting3 = 303
+            _ghostAction = 303
             AxisHelper.ShowLineStyleDialog("Y2 Axis : ", SkinButAxisY2,
                       _histogram.Axis(2).Line, _histogram.Axis(2).LineAddEnds,
                       _formTypeCode)
 
          Case SkinButAxisY.Name ' Y Axis Spine:
-            _intSetting3 = 304
+            _ghostAction = 304
             AxisHelper.ShowLineStyleDialog("Y Axis : ", SkinButAxisY,
                     _histogram.Axis(3).Line, _histogram.Axis(3).LineAddEnds,
                       _formTypeCode)
 
          Case SkinButGridLineMajX.Name ' Grid Lines Major X
-            _intSetting3 = 305
+            _ghostAction = 305
             AxisHelper.ShowLineStyleDialog("Grid Lines Major X : ", SkinButGridLineMajX,
                       _histogram.Axis(0).GridMajor.Line, _histogram.Axis(0).GridMajor.LineAddEnds,
                       _formTypeCode)
@@ -96,7 +96,7 @@ Partial Public NotInheritable Class HistogramFrm
 
          Case SkinButGridLineMinX.Name ' Grid Lines Minor X
 
-            _intSetting3 = 306
+            _ghostAction = 306
             AxisHelper.ShowLineStyleDialog("Grid Lines Minor X : ", SkinButGridLineMinX,
                       _histogram.Axis(0).GridMinor.Line, _histogram.Axis(0).GridMinor.LineAddEnds,
                       _formTypeCode)
@@ -106,21 +106,21 @@ Partial Public NotInheritable Class HistogramFrm
 
          Case SkinButGridLineX.Name ' Grid Lines X for 1st variable
 
-            _intSetting3 = 309
+            _ghostAction = 309
             AxisHelper.ShowLineStyleDialog("Grid Lines X Variable 1 : ", SkinButGridLineX,
                       _histogram.GridLine1(1).Line, _histogram.GridLine1(1).LineAddEnds,
                       _formTypeCode)
 
          Case SkinButGridLineY.Name ' Grid Lines Y Variable 1
 
-            _intSetting3 = 310
+            _ghostAction = 310
             AxisHelper.ShowLineStyleDialog("Grid Lines Y Variable 1 : ", SkinButGridLineY,
                       _histogram.GridLine2(1).Line, _histogram.GridLine2(1).LineAddEnds,
                       _formTypeCode)
 
          Case SkinButGridLineMajY2.Name ' Grid Lines Major Y2
 
-            _intSetting3 = 307
+            _ghostAction = 307
             AxisHelper.ShowLineStyleDialog("Grid Lines Major Y2 : ", SkinButGridLineMajY2,
                       _histogram.Axis(3).GridMajor.Line, _histogram.Axis(3).GridMajor.LineAddEnds,
                       _formTypeCode)
@@ -130,7 +130,7 @@ Partial Public NotInheritable Class HistogramFrm
 
          Case SkinButGridLineMinY2.Name '  Grid Lines Minor Y2
 
-            _intSetting3 = 308
+            _ghostAction = 308
             AxisHelper.ShowLineStyleDialog("Grid Lines Minor Y2 : ", SkinButGridLineMinY2,
                       _histogram.Axis(3).GridMinor.Line, _histogram.Axis(3).GridMinor.LineAddEnds,
                       _formTypeCode)
@@ -139,7 +139,7 @@ Partial Public NotInheritable Class HistogramFrm
 
          Case SkinButGridLineX2.Name ' Grid Lines X Variable 2
 
-            _intSetting3 = 311
+            _ghostAction = 311
 
             ' This button edits index 0 of GridLine1, while SkinButGridLineX edits index 1.
             AxisHelper.ShowLineStyleDialog("Grid Lines X Variable 1 : ", SkinButGridLineX2,
@@ -148,7 +148,7 @@ Partial Public NotInheritable Class HistogramFrm
 
          Case SkinButGridLineY2.Name ' Grid Lines Y Variable 2
 
-            _intSetting3 = 312
+            _ghostAction = 312
 
             AxisHelper.ShowLineStyleDialog("Grid Lines Y Variable 2 : ", SkinButGridLineY2,
                       _histogram.GridLine2(0).Line, _histogram.GridLine2(0).LineAddEnds,
@@ -157,7 +157,7 @@ Partial Public NotInheritable Class HistogramFrm
             ' Parameters Here are Background Titles and Legend
          Case SkinButTitleBackFrame.Name ' Background frame colors
 
-            _intSetting3 = 329
+            _ghostAction = 329
 
             AxisHelper.ShowLineStyleDialog("Background Frame : ", SkinButTitleBackFrame,
                       _histogram.PlotDataSet.BackgroundFrame,
@@ -165,7 +165,7 @@ Partial Public NotInheritable Class HistogramFrm
                       _formTypeCode)
          Case SkinButLegend.Name ' Legend Frame and Interior
 
-            _intSetting3 = 319
+            _ghostAction = 319
 
             AxisHelper.ShowLineStyleDialog("Legend : ", SkinButLegend,
                       _histogram.Legend.Frame,
@@ -177,7 +177,7 @@ Partial Public NotInheritable Class HistogramFrm
             ' SelectedIndex is zero-based and the Line collection is read from 1, so the first
             ' combo entry (index 0) edits Line(1).
             Dim LineNumber As Integer = cmbLineType.SelectedIndex + 1
-            _intSetting3 = 320
+            _ghostAction = 320
             AxisHelper.ShowLineStyleDialog("Line Type Number " + LineNumber.ToString + " Color : ", SkinButLineType,
             _histogram.Line(LineNumber).Line,
             _histogram.Line(LineNumber).LineAddEnds,

@@ -656,7 +656,7 @@ Partial Public NotInheritable Class HistogramFrm
     Private _labelTexts() As String
     Private _buttonTexts() As String
     Private _intSetting2 As Integer
-    Private _intSetting3 As Integer
+    Private _ghostAction As Integer
 
     ''' <summary>
     ''' PlotMode and the fields after it are Friend plain fields, not properties. Any code in the

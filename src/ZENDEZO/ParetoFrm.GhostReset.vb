@@ -5,16 +5,16 @@ Partial Public NotInheritable Class ParetoFrm
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' This puts the held copy back into the chart part chosen by CurrentStep, then redraws. The
+    ''' This puts the held copy back into the chart part chosen by _ghostAction, then redraws. The
     ''' held field (_textLine, _fill, _tickmark and so on) must be the one that was taken for that
-    ''' same step. Each branch only picks where the copy goes. A CurrentStep with no matching case
+    ''' same step. Each branch only picks where the copy goes. A _ghostAction with no matching case
     ''' changes nothing but still redraws.
     ''' </summary>
     Public Sub GhostReset()
 
 
 
-        Select Case CurrentStep
+        Select Case _ghostAction
             Case 1
                 ' Steps 1 to 8 do not fill the title slots in order. They go through index 2, 3,
                 ' 0, 1, with Title1 on odd steps and Title2 on even ones. Keep this mapping the
@@ -71,7 +71,7 @@ Partial Public NotInheritable Class ParetoFrm
                 _barChart.Legend.SymbolLabels(0).TxT = CType(_textLine.Clone, TextLineStructure)
             Case 31, 33
                 ' _intArray3 maps the selected position to the SymbolLabels index, as in the edit
-                ' (CurrentStep 31, 33) and in cases 41 and 42. Slot 0 is restored by cases 30 and 32.
+                ' (_ghostAction 31, 33) and in cases 41 and 42. Slot 0 is restored by cases 30 and 32.
                 _barChart.Legend.SymbolLabels(_intArray3(ParetoCheckedList01.SelectedIndex + 1)).TxT = CType(_textLine.Clone, TextLineStructure)
 
             Case 34

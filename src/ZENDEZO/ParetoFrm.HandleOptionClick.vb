@@ -36,36 +36,36 @@ Partial Public NotInheritable Class ParetoFrm
         ' Dispatch goes by control Name and the first matching Case wins. Every button wired to
         ' this handler needs a distinct Name, or the later Case never runs.
         Select Case Source
-            Case Button42.Name : CurrentStep = 101 : AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47473), _barChart.Labs.Title1(2), CInt(FormKind))
-            Case Button6.Name : CurrentStep = 102 : AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47510), _barChart.Labs.Title2(2), CInt(FormKind))
-            Case Button5.Name : CurrentStep = 103 : AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47547), _barChart.Labs.Title1(3), CInt(FormKind))
-            Case Button32.Name : CurrentStep = 104 : AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47590), _barChart.Labs.Title2(3), CInt(FormKind))
-            Case Button27.Name : CurrentStep = 105 : AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47633), _barChart.Labs.Title1(0), CInt(FormKind))
-            Case Button25.Name : CurrentStep = 106 : AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47672), _barChart.Labs.Title2(0), CInt(FormKind))
-            Case Button232.Name : CurrentStep = 107 : AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47711), _barChart.Labs.Title1(1), CInt(FormKind))
-            Case Button21.Name : CurrentStep = 108 : AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47752), _barChart.Labs.Title2(1), CInt(FormKind))
-            Case Button2.Name : CurrentStep = 109
+            Case Button42.Name : _ghostAction = 101 : AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47473), _barChart.Labs.Title1(2), CInt(FormKind))
+            Case Button6.Name : _ghostAction = 102 : AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47510), _barChart.Labs.Title2(2), CInt(FormKind))
+            Case Button5.Name : _ghostAction = 103 : AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47547), _barChart.Labs.Title1(3), CInt(FormKind))
+            Case Button32.Name : _ghostAction = 104 : AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47590), _barChart.Labs.Title2(3), CInt(FormKind))
+            Case Button27.Name : _ghostAction = 105 : AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47633), _barChart.Labs.Title1(0), CInt(FormKind))
+            Case Button25.Name : _ghostAction = 106 : AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47672), _barChart.Labs.Title2(0), CInt(FormKind))
+            Case Button232.Name : _ghostAction = 107 : AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47711), _barChart.Labs.Title1(1), CInt(FormKind))
+            Case Button21.Name : _ghostAction = 108 : AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47752), _barChart.Labs.Title2(1), CInt(FormKind))
+            Case Button2.Name : _ghostAction = 109
                 Dim N As Integer
                 ' The value depends on orientation. Axes 0 and 1 take 12 in orientation 0 and 10
                 ' otherwise. Axes 2 and 3 take the reverse, see the Button1 and Button10 cases.
                 If _barChart.PlotData.Orientation = 0 Then N = 12 Else N = 10
                 AxisHelper.EditTextLine(0, N, StringTable.ReadString(86689), _barChart.Axis(0).Label, CInt(FormKind))
-            Case Button122.Name : CurrentStep = 110
+            Case Button122.Name : _ghostAction = 110
                 Dim N As Integer
                 If _barChart.PlotData.Orientation = 0 Then N = 12 Else N = 10
                 AxisHelper.EditTextLine(1, N, StringTable.ReadString(86768), _barChart.Axis(1).Label, CInt(FormKind))
-            Case Button1.Name : CurrentStep = 111
+            Case Button1.Name : _ghostAction = 111
                 Dim N As Integer
                 If _barChart.PlotData.Orientation = 0 Then N = 10 Else N = 12
                 AxisHelper.EditTextLine(2, N, StringTable.ReadString(86847), _barChart.Axis(2).Label, CInt(FormKind))
-            Case Button10.Name : CurrentStep = 112
+            Case Button10.Name : _ghostAction = 112
                 Dim N As Integer
                 If _barChart.PlotData.Orientation = 0 Then N = 10 Else N = 12
                 AxisHelper.EditTextLine(3, N, StringTable.ReadString(86922), _barChart.Axis(3).Label, CInt(FormKind))
-            Case Button72.Name : CurrentStep = 113
+            Case Button72.Name : _ghostAction = 113
                 Dim N As Integer = 13
                 AxisHelper.EditTextLine(0, N, StringTable.ReadString(86997), _barChart.Axis(0).Ref.Label, CInt(FormKind))
-            Case Button14.Name : CurrentStep = 114
+            Case Button14.Name : _ghostAction = 114
                 Dim N As Integer = 13
                 AxisHelper.EditTextLine(1, N, StringTable.ReadString(87096), _barChart.Axis(1).Ref.Label, CInt(FormKind))
             Case Button16.Name
@@ -73,159 +73,159 @@ Partial Public NotInheritable Class ParetoFrm
                 ' Reference labels of axes 2 and 3 take 13 only in orientation 0 and 3 otherwise.
                 ' Axes 0 and 1 always take 13.
                 If _barChart.PlotData.Orientation = 0 Then N = 13 Else N = 3
-                CurrentStep = 115
+                _ghostAction = 115
                 AxisHelper.EditTextLine(2, N, StringTable.ReadString(87195), _barChart.Axis(2).Ref.Label, CInt(FormKind))
-            Case Button8.Name : CurrentStep = 116
+            Case Button8.Name : _ghostAction = 116
                 Dim N As Integer
                 If _barChart.PlotData.Orientation = 0 Then N = 13 Else N = 3
                 AxisHelper.EditTextLine(3, N, StringTable.ReadString(87288), _barChart.Axis(3).Ref.Label, CInt(FormKind))
-            Case Button9.Name : CurrentStep = 117
+            Case Button9.Name : _ghostAction = 117
                 AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48201), _barChart.Legend.Label, CInt(FormKind))
-            Case ParetoButton01.Name : CurrentStep = 118
+            Case ParetoButton01.Name : _ghostAction = 118
                 AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48244), _barChart.Legend.Label2, CInt(FormKind))
-            Case RefreshButton.Name : CurrentStep = 1
+            Case RefreshButton.Name : _ghostAction = 1
                 AxisHelper.EditTextFormat(RefreshButton, _barChart.Labs.Title1(2), StringTable.ReadString(48287), CInt(FormKind))
-            Case Button02.Name : CurrentStep = 2
+            Case Button02.Name : _ghostAction = 2
                 AxisHelper.EditTextFormat(Button02, _barChart.Labs.Title2(2), StringTable.ReadString(48354), CInt(FormKind))
-            Case Button032.Name : CurrentStep = 3
+            Case Button032.Name : _ghostAction = 3
                 AxisHelper.EditTextFormat(Button032, _barChart.Labs.Title1(3), StringTable.ReadString(48421), CInt(FormKind))
-            Case Button01.Name : CurrentStep = 4
+            Case Button01.Name : _ghostAction = 4
                 AxisHelper.EditTextFormat(Button01, _barChart.Labs.Title2(3), StringTable.ReadString(48494), CInt(FormKind))
-            Case ButtonNc.Name : CurrentStep = 5
+            Case ButtonNc.Name : _ghostAction = 5
                 AxisHelper.EditTextFormat(ButtonNc, _barChart.Labs.Title1(0), StringTable.ReadString(48567), CInt(FormKind))
-            Case Button26.Name : CurrentStep = 6
+            Case Button26.Name : _ghostAction = 6
                 AxisHelper.EditTextFormat(Button26, _barChart.Labs.Title2(0), StringTable.ReadString(48636), CInt(FormKind))
-            Case Button24.Name : CurrentStep = 7
+            Case Button24.Name : _ghostAction = 7
                 AxisHelper.EditTextFormat(Button24, _barChart.Labs.Title1(1), StringTable.ReadString(48705), CInt(FormKind))
-            Case Button22.Name : CurrentStep = 8
+            Case Button22.Name : _ghostAction = 8
                 AxisHelper.EditTextFormat(Button22, _barChart.Labs.Title2(1), StringTable.ReadString(48776), CInt(FormKind))
-            Case PrintButton.Name : CurrentStep = 9
+            Case PrintButton.Name : _ghostAction = 9
                 AxisHelper.EditTextFormat(PrintButton, _barChart.Legend.Label, StringTable.ReadString(48847), CInt(FormKind))
-            Case ParetoButton02.Name : CurrentStep = 34
+            Case ParetoButton02.Name : _ghostAction = 34
                 AxisHelper.EditTextFormat(ParetoButton02, _barChart.Legend.Label2, StringTable.ReadString(48910), CInt(FormKind))
-            Case Button09.Name : CurrentStep = 10
+            Case Button09.Name : _ghostAction = 10
                 AxisHelper.EditTextFormat(Button09, _barChart.Axis(0).Ref.Label, StringTable.ReadString(48973), CInt(FormKind))
-            Case ButtonNC4.Name : CurrentStep = 51
+            Case ButtonNC4.Name : _ghostAction = 51
                 AxisHelper.EditTextFormat(ButtonNC4, _barChart.DataLabelPct, StringTable.ReadString(298149), CInt(FormKind))
-            Case ButtonNC3.Name : CurrentStep = 52
+            Case ButtonNC3.Name : _ghostAction = 52
                 Dim N As Integer
                 If _barChart.PlotData.Orientation = 0 Then N = 12 Else N = 10
                 AxisHelper.EditTextLine(0, N, StringTable.ReadString(298220), _barChart.DataLabelPct, CInt(FormKind))
-            Case ButtonNC2.Name : CurrentStep = 61
+            Case ButtonNC2.Name : _ghostAction = 61
                 AxisHelper.EditTextFormat(ButtonNC2, _barChart.DataLabel, StringTable.ReadString(52164), CInt(FormKind))
-            Case ButtonNC1.Name : CurrentStep = 62
+            Case ButtonNC1.Name : _ghostAction = 62
                 Dim N As Integer
                 If _barChart.PlotData.Orientation = 0 Then N = 12 Else N = 10
                 AxisHelper.EditTextLine(0, N, StringTable.ReadString(52229), _barChart.DataLabel, CInt(FormKind))
-            Case Button15.Name : CurrentStep = 11
+            Case Button15.Name : _ghostAction = 11
                 AxisHelper.EditTextFormat(Button15, _barChart.Axis(1).Ref.Label, StringTable.ReadString(49048), CInt(FormKind))
-            Case Button17.Name : CurrentStep = 12
+            Case Button17.Name : _ghostAction = 12
                 AxisHelper.EditTextFormat(Button17, _barChart.Axis(2).Ref.Label, StringTable.ReadString(49125), CInt(FormKind))
-            Case Button102.Name : CurrentStep = 13
+            Case Button102.Name : _ghostAction = 13
                 AxisHelper.EditTextFormat(Button102, _barChart.Axis(3).Ref.Label, StringTable.ReadString(49198), CInt(FormKind))
-            Case Button042.Name : CurrentStep = 14
+            Case Button042.Name : _ghostAction = 14
                 AxisHelper.EditTextFormat(Button042, _barChart.Axis(0).Label, StringTable.ReadString(87381), CInt(FormKind))
-            Case Button13.Name : CurrentStep = 15
+            Case Button13.Name : _ghostAction = 15
                 AxisHelper.EditTextFormat(Button13, _barChart.Axis(1).Label, StringTable.ReadString(87488), CInt(FormKind))
-            Case Button05.Name : CurrentStep = 16
+            Case Button05.Name : _ghostAction = 16
                 AxisHelper.EditTextFormat(Button05, _barChart.Axis(2).Label, StringTable.ReadString(87595), CInt(FormKind))
-            Case Button11.Name : CurrentStep = 17
+            Case Button11.Name : _ghostAction = 17
                 AxisHelper.EditTextFormat(Button11, _barChart.Axis(3).Label, StringTable.ReadString(87698), CInt(FormKind))
-            Case Button62.Name : CurrentStep = 18
+            Case Button62.Name : _ghostAction = 18
                 AxisHelper.EditTextFormat(Button62, _barChart.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), CInt(FormKind))
-            Case Button013.Name : CurrentStep = 19
+            Case Button013.Name : _ghostAction = 19
                 AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), _barChart.Legend.GroupLabels(0).TxT, CInt(FormKind))
-            Case Button7.Name : CurrentStep = 20
+            Case Button7.Name : _ghostAction = 20
                 ' GroupOrder maps a list position to a group number. The editor works on the group
                 ' shown at that position, not on GLab at the position index.
                 Dim Num As Integer = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1)
                 AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & Num.ToString() & StringTable.ReadString(49740), _barChart.Legend.GroupLabels(Num).TxT, CInt(FormKind))
-            Case Button12.Name : CurrentStep = 21
+            Case Button12.Name : _ghostAction = 21
                 Dim Num As Integer = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1)
                 AxisHelper.EditTextFormat(Button12, _barChart.Legend.GroupLabels(Num).TxT, StringTable.ReadString(49713) & Num.ToString() & StringTable.ReadString(49767), CInt(FormKind))
-            Case Button033.Name : CurrentStep = 26
+            Case Button033.Name : _ghostAction = 26
                 AxisHelper.EditTextFormat(Button033, _barChart.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), CInt(FormKind))
-            Case Button07.Name : CurrentStep = 27
+            Case Button07.Name : _ghostAction = 27
                 ' _intArray4 maps the ParetoCheckedList02 position to the VLab entry to edit.
                 Dim Num As Integer = _intArray4(ParetoCheckedList02.SelectedIndex + 1)
                 AxisHelper.EditTextFormat(Button07, _barChart.Legend.ValueLabels2(Num).TxT, StringTable.ReadString(50023) & Num.ToString() & StringTable.ReadString(49767), CInt(FormKind))
-            Case Button022.Name : CurrentStep = 28
+            Case Button022.Name : _ghostAction = 28
                 AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), _barChart.Legend.ValueLabels2(0).TxT, CInt(FormKind))
-            Case Button063.Name : CurrentStep = 29
+            Case Button063.Name : _ghostAction = 29
                 Dim Num As Integer = _intArray4(ParetoCheckedList02.SelectedIndex + 1)
                 AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & Num.ToString() & StringTable.ReadString(49740), _barChart.Legend.ValueLabels2(Num).TxT, CInt(FormKind))
-            Case Button053.Name : CurrentStep = 30
+            Case Button053.Name : _ghostAction = 30
                 AxisHelper.EditTextFormat(Button053, _barChart.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), CInt(FormKind))
-            Case Button093.Name : CurrentStep = 31
+            Case Button093.Name : _ghostAction = 31
                 ' _intArray3 maps the ParetoCheckedList01 position to the SLab entry to edit.
                 Dim Numb As Integer = _intArray3(ParetoCheckedList01.SelectedIndex + 1)
                 AxisHelper.EditTextFormat(Button093, _barChart.Legend.SymbolLabels(Numb).TxT, StringTable.ReadString(50216) & Numb.ToString() & StringTable.ReadString(49767), CInt(FormKind))
-            Case Button04.Name : CurrentStep = 32
+            Case Button04.Name : _ghostAction = 32
                 AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), _barChart.Legend.SymbolLabels(0).TxT, CInt(FormKind))
-            Case Button082.Name : CurrentStep = 33
+            Case Button082.Name : _ghostAction = 33
                 Dim Numb As Integer = _intArray3(ParetoCheckedList01.SelectedIndex + 1)
                 AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & Numb.ToString() & StringTable.ReadString(49740), _barChart.Legend.SymbolLabels(Numb).TxT, CInt(FormKind))
-            Case ParetoButton04.Name : CurrentStep = 35
+            Case ParetoButton04.Name : _ghostAction = 35
                 Dim Num As Integer = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1)
                 AxisHelper.EditTextFormat(ParetoButton04, _barChart.Legend.GroupLabels(Num).Title, StringTable.ReadString(50322), CInt(FormKind))
-            Case ParetoButton03.Name : CurrentStep = 36
+            Case ParetoButton03.Name : _ghostAction = 36
                 Dim Num As Integer = _barChart.Legend.GroupOrder(ParetoCheckedList03.SelectedIndex + 1)
                 AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & Num.ToString() & StringTable.ReadString(50403), _barChart.Legend.GroupLabels(Num).Title, CInt(FormKind))
-            Case ParetoButton06.Name : CurrentStep = 39
+            Case ParetoButton06.Name : _ghostAction = 39
                 Dim Numb As Integer = _intArray4(ParetoCheckedList02.SelectedIndex + 1)
                 AxisHelper.EditTextFormat(ParetoButton06, _barChart.Legend.ValueLabels2(Numb).Title, StringTable.ReadString(50526), CInt(FormKind))
-            Case ParetoButton05.Name : CurrentStep = 40
+            Case ParetoButton05.Name : _ghostAction = 40
                 Dim Numb As Integer = _intArray4(ParetoCheckedList02.SelectedIndex + 1)
                 AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) & Numb.ToString() & StringTable.ReadString(50403), _barChart.Legend.ValueLabels2(Numb).Title, CInt(FormKind))
-            Case ParetoButton08.Name : CurrentStep = 41
+            Case ParetoButton08.Name : _ghostAction = 41
                 Dim Numb As Integer = _intArray3(ParetoCheckedList01.SelectedIndex + 1)
                 AxisHelper.EditTextFormat(ParetoButton08, _barChart.Legend.SymbolLabels(Numb).Title, StringTable.ReadString(50526), CInt(FormKind))
-            Case ParetoButton07.Name : CurrentStep = 42
+            Case ParetoButton07.Name : _ghostAction = 42
                 Dim Numb As Integer = _intArray3(ParetoCheckedList01.SelectedIndex + 1)
                 AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & Numb.ToString() & StringTable.ReadString(50403), _barChart.Legend.SymbolLabels(Numb).Title, CInt(FormKind))
-            Case Button072.Name : CurrentStep = 201
+            Case Button072.Name : _ghostAction = 201
                 Dim O As Integer = 0
                 AxisHelper.EditTickmarks(O, Button072, _barChart.Axis(0).Line, _barChart.Axis(0).TickMajor, StringTable.ReadString(87801), 0, CInt(FormKind))
-            Case Button08.Name : CurrentStep = 202
+            Case Button08.Name : _ghostAction = 202
                 Dim O As Integer = 0
                 AxisHelper.EditTickmarks(O, Button08, _barChart.Axis(0).Line, _barChart.Axis(0).TickMinor, StringTable.ReadString(87872), 0, CInt(FormKind))
-            Case Button19.Name : CurrentStep = 203
+            Case Button19.Name : _ghostAction = 203
                 Dim O As Integer = 0
                 AxisHelper.EditTickmarks(O, Button19, _barChart.Axis(1).Line, _barChart.Axis(1).TickMajor, StringTable.ReadString(87943), 0, CInt(FormKind))
-            Case Button18.Name : CurrentStep = 204
+            Case Button18.Name : _ghostAction = 204
                 Dim O As Integer = 0
                 AxisHelper.EditTickmarks(O, Button18, _barChart.Axis(1).Line, _barChart.Axis(1).TickMinor, StringTable.ReadString(88014), 0, CInt(FormKind))
-            Case Button062.Name : CurrentStep = 205
+            Case Button062.Name : _ghostAction = 205
                 Dim O As Integer = 0
                 AxisHelper.EditTickmarks(O, Button062, _barChart.Axis(2).Line, _barChart.Axis(2).TickMajor, StringTable.ReadString(88085), 1, CInt(FormKind))
-            Case Button20.Name : CurrentStep = 207
+            Case Button20.Name : _ghostAction = 207
                 Dim O As Integer = 0
                 AxisHelper.EditTickmarks(O, Button20, _barChart.Axis(3).Line, _barChart.Axis(3).TickMajor, StringTable.ReadString(88140), 1, CInt(FormKind))
-            Case ButtonNC6.Name : CurrentStep = 209
+            Case ButtonNC6.Name : _ghostAction = 209
                 AxisHelper.EditNumberFormat(StringTable.ReadString(88195), _barChart.Axis(0).Ref.Format, CInt(FormKind))
-            Case ButtonNC5.Name : CurrentStep = 210
+            Case ButtonNC5.Name : _ghostAction = 210
                 AxisHelper.EditNumberFormat(StringTable.ReadString(88240), _barChart.Axis(1).Ref.Format, CInt(FormKind))
-            Case ButtonNC8.Name : CurrentStep = 211
+            Case ButtonNC8.Name : _ghostAction = 211
                 AxisHelper.EditNumberFormat(StringTable.ReadString(88285), _barChart.DataLabelFormat, CInt(FormKind))
-            Case ButtonNC7.Name : CurrentStep = 212
+            Case ButtonNC7.Name : _ghostAction = 212
                 AxisHelper.EditNumberFormat(StringTable.ReadString(298275), _barChart.DataLabelFormatPct, CInt(FormKind))
             ' Both buttons open the same scale editor for axes 0 and 1 together.
-            Case Button012.Name, Button043.Name : CurrentStep = 218
+            Case Button012.Name, Button043.Name : _ghostAction = 218
                 AxisHelper.EditAxisGrids(_barChart.Axis(0), _barChart.Axis(1), _hasMajorElementsAxes01, _hasMinorElementsAxes01, StringTable.ReadString(88320), CInt(FormKind), False)
 
-            Case Button03.Name : CurrentStep = 219
+            Case Button03.Name : _ghostAction = 219
                 ' Button03 and Button023 open the same dialog but record different steps.
                 PlotFormFactory.ShowAxisExtendDialog(_barChart.Meta, StringTable.ReadString(51528), CInt(FormKind))
-            Case Button023.Name : CurrentStep = 220
+            Case Button023.Name : _ghostAction = 220
                 PlotFormFactory.ShowAxisExtendDialog(_barChart.Meta, StringTable.ReadString(51528), CInt(FormKind))
-            Case Button4.Name : CurrentStep = 321
+            Case Button4.Name : _ghostAction = 321
                 ' Comments are indexed straight from the list position, with no order map.
                 AxisHelper.EditTextFormat(Button4, _barChart.Labs.Comments(ParetoCheckedList06.SelectedIndex + 1), StringTable.ReadString(51897), CInt(FormKind))
-            Case CancelButton.Name : CurrentStep = 557
+            Case CancelButton.Name : _ghostAction = 557
                 AxisHelper.ShowLineFormDialog(StringTable.ReadString(78149), _barChart.BarS.Border.Line, _barChart.BarS.Border.LineAddEnds, CInt(FormKind))
-            Case ResetButton2.Name : CurrentStep = 559
+            Case ResetButton2.Name : _ghostAction = 559
                 AxisHelper.ShowSymbolFormatDialog(StringTable.ReadString(298304), _barChart.BarS.SymGroups, True, StringTable.ReadString(78172), Enums._SourceType.Fills, _barChart.BarS.FillGroups, CInt(FormKind), False)
-            Case ConfirmButton2.Name : CurrentStep = 560
+            Case ConfirmButton2.Name : _ghostAction = 560
                 AxisHelper.ShowFillDialog3(StringTable.ReadString(78172), _barChart.BarS.FillGroups, CInt(FormKind))
             Case Button23.Name
                 ' A new reference line is appended at index NumLines. The array upper bound equals

@@ -17,7 +17,7 @@ Partial Public Class ParetoFrm
 
         Select Case ActiveSB.Name
             Case SplitButton1.Name
-                CurrentStep = 301
+                _ghostAction = 301
                 Dim MainAxisLineButton As Button
                 MainAxisLineButton = SplitButton1
                 ' The dialog gets both the button and the chart's line structure. The button is
@@ -25,33 +25,33 @@ Partial Public Class ParetoFrm
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55254), MainAxisLineButton, _barChart.Axis(0).Line, _barChart.Axis(0).LineAddEnds, CInt(FormKind))
                 SplitButton12 = CType(MainAxisLineButton, SplitButton)
             Case SplitButton10.Name
-                CurrentStep = 302
+                _ghostAction = 302
                 Dim CrossAxisLineButton As Button
                 CrossAxisLineButton = SplitButton10
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55297), CrossAxisLineButton, _barChart.Axis(1).Line, _barChart.Axis(1).LineAddEnds, CInt(FormKind))
                 SplitButton10 = CType(CrossAxisLineButton, SplitButton)
             Case SplitButton11.Name
-                CurrentStep = 303
+                _ghostAction = 303
                 Dim RelAxisLineButton As Button
                 RelAxisLineButton = SplitButton11
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55342), RelAxisLineButton, _barChart.Axis(2).Line, _barChart.Axis(2).LineAddEnds, CInt(FormKind))
                 SplitButton11 = CType(RelAxisLineButton, SplitButton)
             Case SplitButton2.Name
-                CurrentStep = 304
+                _ghostAction = 304
                 Dim KeyAxisLineButton As Button
                 KeyAxisLineButton = SplitButton2
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55383), KeyAxisLineButton, _barChart.Axis(3).Line, _barChart.Axis(3).LineAddEnds, CInt(FormKind))
                 SplitButton2 = CType(KeyAxisLineButton, SplitButton)
 
             Case GetSplitButton13().Name 'Connect Means
-                CurrentStep = 573
+                _ghostAction = 573
                 Dim ConnectMedLineButton As Button
                 ConnectMedLineButton = GetSplitButton13()
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(298579), ConnectMedLineButton, _barChart.BarS.ConnectBetweenMeans.Line, _barChart.BarS.ConnectBetweenMeans.LineAddEnds, CInt(FormKind))
                 SetSplitButton1(CType(ConnectMedLineButton, SplitButton))
 
             Case GetSplitButton6().Name 'Grid Line Axis1 Marjor 
-                CurrentStep = 305
+                _ghostAction = 305
                 Dim CurBut As Button
                 CurBut = GetSplitButton6()
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88771), CurBut, _barChart.Axis(0).GridMajor.Line, _barChart.Axis(0).GridMajor.LineAddEnds, CInt(FormKind))
@@ -61,7 +61,7 @@ Partial Public Class ParetoFrm
                 ' both. This must run after the dialog so the copy holds the new style.
                 _barChart.Axis(1).GridMajor.Line = CType(_barChart.Axis(0).GridMajor.Line.Clone(), LegendStructures.LineGroupsStructure)
             Case GetSplitButton5().Name 'Grid Line Axis1 Minor
-                CurrentStep = 306
+                _ghostAction = 306
                 Dim CurBut As Button
                 CurBut = GetSplitButton5()
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88852), CurBut, _barChart.Axis(0).GridMinor.Line, _barChart.Axis(0).GridMinor.LineAddEnds, CInt(FormKind))
@@ -70,7 +70,7 @@ Partial Public Class ParetoFrm
                 _barChart.Axis(1).GridMinor.Line = CType(_barChart.Axis(0).GridMinor.Line.Clone(), LegendStructures.LineGroupsStructure)
 
             Case GetSplitButton9().Name 'Grid Line Axis2 Marjor
-                CurrentStep = 307
+                _ghostAction = 307
                 Dim CurBut As Button
                 CurBut = GetSplitButton9()
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88933), CurBut, _barChart.Axis(3).GridMajor.Line, _barChart.Axis(3).GridMajor.LineAddEnds, CInt(FormKind))
@@ -79,7 +79,7 @@ Partial Public Class ParetoFrm
                 ' axis 1 pair above.
                 _barChart.Axis(2).GridMajor.Line = CType(_barChart.Axis(3).GridMajor.Line.Clone(), LegendStructures.LineGroupsStructure)
             Case GetSplitButton().Name 'Grid Line Axis2 Minor
-                CurrentStep = 308
+                _ghostAction = 308
                 Dim CurBut As Button
                 CurBut = GetSplitButton()
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88990), CurBut, _barChart.Axis(3).GridMinor.Line, _barChart.Axis(3).GridMinor.LineAddEnds, CInt(FormKind))
@@ -87,47 +87,47 @@ Partial Public Class ParetoFrm
                 _barChart.Axis(2).GridMinor.Line = CType(_barChart.Axis(3).GridMinor.Line.Clone(), LegendStructures.LineGroupsStructure)
 
             Case GetSplitButton23().Name 'Cum Line
-                CurrentStep = 333
+                _ghostAction = 333
                 Dim CumLineButton As Button
                 CumLineButton = GetSplitButton23()
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(298618), CumLineButton, _barChart.CumLine.Line, _barChart.CumLine.LineAddEnds, CInt(FormKind))
                 SetSplitButton23(CType(CumLineButton, SplitButton))
 
             Case SplitButton4.Name 'Grid Line Axis2 Top Major
-                CurrentStep = 309
+                _ghostAction = 309
                 Dim CurBut As Button
                 CurBut = SplitButton4
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89132), CurBut, _barChart.GridLine1(1).Line, _barChart.GridLine1(1).LineAddEnds, CInt(FormKind))
                 SplitButton4 = CType(CurBut, SplitButton)
             Case SplitButton3.Name 'Grid Line Axis2 Top Minor
-                CurrentStep = 310
+                _ghostAction = 310
                 Dim CurBut As Button
                 CurBut = SplitButton3
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89211), CurBut, _barChart.GridLine2(1).Line, _barChart.GridLine2(1).LineAddEnds, CInt(FormKind))
                 SplitButton3 = CType(CurBut, SplitButton)
 
             Case SplitButton8.Name 'Grid Line Axis2 Bottom Major
-                CurrentStep = 311
+                _ghostAction = 311
                 Dim CurBut As Button
                 CurBut = SplitButton8
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89132), CurBut, _barChart.GridLine1(0).Line, _barChart.GridLine1(0).LineAddEnds, CInt(FormKind))
                 SplitButton8 = CType(CurBut, SplitButton)
             Case SplitButton7.Name 'Grid Line Axis2 Bottom Minor
-                CurrentStep = 312
+                _ghostAction = 312
                 Dim CurBut As Button
                 CurBut = SplitButton7
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89290), CurBut, _barChart.GridLine2(0).Line, _barChart.GridLine2(0).LineAddEnds, CInt(FormKind))
                 SplitButton7 = CType(CurBut, SplitButton)
 
             Case GetExportSplit().Name 'Plot BG box
-                CurrentStep = 329
+                _ghostAction = 329
                 Dim FrameBut As Button
                 FrameBut = GetExportSplit()
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55907), FrameBut, _barChart.PlotData.BackgroundFrame, _barChart.PlotData.BackgroundFrameAddEnds, CInt(FormKind))
                 SetExportSplit(CType(FrameBut, SplitButton))
 
             Case SplitButtonFirst.Name 'Legend Box
-                CurrentStep = 319
+                _ghostAction = 319
                 Dim FrameBut As Button
                 FrameBut = SplitButtonFirst
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55964), FrameBut, _barChart.Legend.Frame, _barChart.Legend.FrameAddEnds, CInt(FormKind))
@@ -138,7 +138,7 @@ Partial Public Class ParetoFrm
                 ' gives AxisNum 0.
                 AxisNum = Me.ParetoCheckedList04.SelectedIndex + 1
 
-                CurrentStep = 320
+                _ghostAction = 320
                 Dim LineNumButton As Button
                 LineNumButton = GetSplitButton12()
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(56013) + AxisNum.ToString + StringTable.ReadString(55239), LineNumButton, _barChart.Line(AxisNum).Line, _barChart.Line(AxisNum).LineAddEnds, CInt(FormKind))
@@ -187,26 +187,26 @@ Partial Public Class ParetoFrm
 
     ''' <summary>
     ''' The drop-down part opens the full fill editor instead of picking a palette entry.
-    ''' CurrentStep records which of the three fills is being edited.
+    ''' _ghostAction records which of the three fills is being edited.
     ''' </summary>
     Private Sub FillColorDropDown(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim ActiveSB As SplitButton
         ActiveSB = CType(sender, SplitButton)
         Select Case ActiveSB.Name
             Case GetSplitButton02().Name ' Background Fill Color
-                CurrentStep = 44
+                _ghostAction = 44
                 Dim FillBut As Button
                 FillBut = GetSplitButton02()
                 PlotRenderer3.EditFill(FillBut, _barChart.PlotData.BackgroundFill, CInt(FormKind))
                 SplitButton02 = CType(FillBut, SplitButton)
             Case GetSplitButton01().Name 'Plot Fill (Wall) Color
-                CurrentStep = 45
+                _ghostAction = 45
                 Dim FillBut As Button
                 FillBut = GetSplitButton01()
                 PlotRenderer3.EditFill(FillBut, _barChart.PlotData.InteriorFill, CInt(FormKind))
                 SplitButton01 = CType(FillBut, SplitButton)
             Case SplitButtonSecond.Name 'Legend Fill
-                CurrentStep = 43
+                _ghostAction = 43
                 Dim FillBut As Button
                 FillBut = SplitButtonSecond
                 PlotRenderer3.EditFill(FillBut, _barChart.Legend.Fill, CInt(FormKind))
@@ -251,8 +251,8 @@ Partial Public Class ParetoFrm
         Select Case ActiveSB.Name
             Case GetSplitButton22().Name 'Symbol color
                 I = ParetoCheckedList05.SelectedIndex + 1
-                CurrentStep = 46
-                ' Keeps the group or series number being edited, next to CurrentStep.
+                _ghostAction = 46
+                ' Keeps the group or series number being edited, next to _ghostAction.
                 _intValue7 = I
                 PlotRenderer3.EditSymbol(_barChart.ExtraSymbols.Group(I), StringTable.ReadString(56079) + I.ToString, CInt(FormKind))
                 PlotFormFactory.DrawSymbolImage(3, _barChart.ExtraSymbols.Group(I), GetSplitButton22().Image)
@@ -267,7 +267,7 @@ Partial Public Class ParetoFrm
                 Else
                     Name = StringTable.ReadString(89408) + R.ToString
                 End If
-                CurrentStep = 47
+                _ghostAction = 47
                 _intValue7 = R
 
         End Select

@@ -643,7 +643,7 @@ Partial Public NotInheritable Class ParetoFrm
 	''' throws NullReferenceException. The same applies to _stringValue1 and _caption.
 	''' </summary>
 	Friend _fileName As String
-	Private CurrentStep As Integer
+	Private _ghostAction As Integer
 	''' <summary>
 	''' An enum field starts at the value 0 until it is set. This holds even if the enum declares no
 	''' member with that value.

@@ -9,13 +9,13 @@ Partial Public NotInheritable Class RosePlotFrm
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Copies the dialog's edit buffer for the element picked by _legendIndexCurrent into
+    ''' Copies the dialog's edit buffer for the element picked by _ghostAction into
     ''' _rosePlot, then redraws. Each branch stores what Clone returns, not the buffer object. CType
     ''' raises InvalidCastException at run time if that result is not the target structure type. An
     ''' index that matches no case changes nothing, but the plot is still redrawn.
     ''' </summary>
     Sub GhostReset()
-        Select Case _legendIndexCurrent
+        Select Case _ghostAction
 
             '1 Titles 0:1
             Case 1

@@ -6,7 +6,7 @@ Namespace ZENDEZO
 
     ''' <summary>
     ''' Handles clicks from every button on the form. The button is matched by its Name, a code is
-    ''' stored in _legendIndexCurrent, and the matching editor is opened. The plot is redrawn at the
+    ''' stored in _ghostAction, and the matching editor is opened. The plot is redrawn at the
     ''' end unless a branch clears ok.
     ''' </summary>
     Private Sub HandleRoseButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -24,132 +24,132 @@ Namespace ZENDEZO
       ' same Name would always run the earlier branch.
       Select Case Btn
 
-        ' Each branch stores its own _legendIndexCurrent value; no two shown branches share one,
+        ' Each branch stores its own _ghostAction value; no two shown branches share one,
         ' and only Case Else stores 0. Codes 101-108 and 117-118 go with the plain text editor for
         ' the same titles and labels that codes 1-9 and 34 edit through a button.
-        Case ButtonSlot080.Name : _legendIndexCurrent = 101 : AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47473), _rosePlot.Labs.Title1(2), _drawOrderCount)
-        Case ButtonSlot084.Name : _legendIndexCurrent = 102 : AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47510), _rosePlot.Labs.Title2(2), _drawOrderCount)
-        Case ButtonSlot082.Name : _legendIndexCurrent = 103 : AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47547), _rosePlot.Labs.Title1(3), _drawOrderCount)
-        Case ButtonSlot078.Name : _legendIndexCurrent = 104 : AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47590), _rosePlot.Labs.Title2(3), _drawOrderCount)
-        Case ButtonNC4.Name : _legendIndexCurrent = 105 : AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47633), _rosePlot.Labs.Title1(0), _drawOrderCount)
-        Case ButtonNC2.Name : _legendIndexCurrent = 106 : AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47672), _rosePlot.Labs.Title2(0), _drawOrderCount)
-        Case ButtonSlot104.Name : _legendIndexCurrent = 107 : AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47711), _rosePlot.Labs.Title1(1), _drawOrderCount)
-        Case ButtonSlot098.Name : _legendIndexCurrent = 108 : AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47752), _rosePlot.Labs.Title2(1), _drawOrderCount)
-        Case ButtonSlot086.Name : _legendIndexCurrent = 117 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48201), _rosePlot.Legend.Label, _drawOrderCount)
-        Case Button92.Name : _legendIndexCurrent = 118 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48244), _rosePlot.Legend.Label2, _drawOrderCount)
+        Case ButtonSlot080.Name : _ghostAction = 101 : AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47473), _rosePlot.Labs.Title1(2), _drawOrderCount)
+        Case ButtonSlot084.Name : _ghostAction = 102 : AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47510), _rosePlot.Labs.Title2(2), _drawOrderCount)
+        Case ButtonSlot082.Name : _ghostAction = 103 : AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47547), _rosePlot.Labs.Title1(3), _drawOrderCount)
+        Case ButtonSlot078.Name : _ghostAction = 104 : AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47590), _rosePlot.Labs.Title2(3), _drawOrderCount)
+        Case ButtonNC4.Name : _ghostAction = 105 : AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47633), _rosePlot.Labs.Title1(0), _drawOrderCount)
+        Case ButtonNC2.Name : _ghostAction = 106 : AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47672), _rosePlot.Labs.Title2(0), _drawOrderCount)
+        Case ButtonSlot104.Name : _ghostAction = 107 : AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47711), _rosePlot.Labs.Title1(1), _drawOrderCount)
+        Case ButtonSlot098.Name : _ghostAction = 108 : AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47752), _rosePlot.Labs.Title2(1), _drawOrderCount)
+        Case ButtonSlot086.Name : _ghostAction = 117 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48201), _rosePlot.Legend.Label, _drawOrderCount)
+        Case Button92.Name : _ghostAction = 118 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48244), _rosePlot.Legend.Label2, _drawOrderCount)
         ' The button is passed to the editor and then stored back through its setter, so the form
         ' keeps the edited button.
-        Case ButtonSlot026.Name : _legendIndexCurrent = 1 : editButton = ButtonSlot026 : AxisHelper.EditTextFormat(editButton, _rosePlot.Labs.Title1(2), StringTable.ReadString(48287), _drawOrderCount) : ButtonSlot027 = DirectCast(editButton, RenlevoControls.ButtonNC)
-        Case ButtonSlot034.Name : _legendIndexCurrent = 2 : editButton = ButtonSlot034 : AxisHelper.EditTextFormat(editButton, _rosePlot.Labs.Title2(2), StringTable.ReadString(48354), _drawOrderCount) : ButtonSlot035 = DirectCast(editButton, RenlevoControls.ButtonNC)
-        Case ButtonSlot050.Name : _legendIndexCurrent = 3 : editButton = ButtonSlot050 : AxisHelper.EditTextFormat(editButton, _rosePlot.Labs.Title1(3), StringTable.ReadString(48421), _drawOrderCount) : ButtonSlot051 = DirectCast(editButton, RenlevoControls.ButtonNC)
-        Case ButtonSlot032.Name : _legendIndexCurrent = 4 : editButton = ButtonSlot032 : AxisHelper.EditTextFormat(editButton, _rosePlot.Labs.Title2(3), StringTable.ReadString(48494), _drawOrderCount) : ButtonSlot033 = DirectCast(editButton, RenlevoControls.ButtonNC)
-        Case ButtonNC5.Name : _legendIndexCurrent = 5 : editButton = ButtonNC5 : AxisHelper.EditTextFormat(editButton, _rosePlot.Labs.Title1(0), StringTable.ReadString(48567), _drawOrderCount) : ButtonNC5 = DirectCast(editButton, RenlevoControls.ButtonNC)
-        Case ButtonNC3.Name : _legendIndexCurrent = 6 : editButton = ButtonNC3 : AxisHelper.EditTextFormat(editButton, _rosePlot.Labs.Title2(0), StringTable.ReadString(48636), _drawOrderCount) : ButtonNC3 = DirectCast(editButton, RenlevoControls.ButtonNC)
-        Case ButtonSlot108.Name : _legendIndexCurrent = 7 : editButton = ButtonSlot108 : AxisHelper.EditTextFormat(editButton, _rosePlot.Labs.Title1(1), StringTable.ReadString(48705), _drawOrderCount) : ButtonNC1 = DirectCast(editButton, RenlevoControls.ButtonNC)
-        Case ButtonSlot102.Name : _legendIndexCurrent = 8 : editButton = ButtonSlot102 : AxisHelper.EditTextFormat(editButton, _rosePlot.Labs.Title2(1), StringTable.ReadString(48776), _drawOrderCount) : ButtonSlot103 = DirectCast(editButton, RenlevoControls.ButtonNC)
-        Case ButtonSlot024.Name : _legendIndexCurrent = 9 : editButton = ButtonSlot024 : AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.Label, StringTable.ReadString(48847), _drawOrderCount) : ButtonSlot025 = DirectCast(editButton, RenlevoControls.ButtonNC)
-        Case Button96.Name : _legendIndexCurrent = 34 : editButton = Button96 : AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.Label2, StringTable.ReadString(48910), _drawOrderCount) : Button97 = DirectCast(editButton, RenlevoControls.ButtonNC)
-        Case Button05.Name : _legendIndexCurrent = 18 : editButton = Button05 : AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), _drawOrderCount) : Button05 = DirectCast(editButton, RenlevoControls.ButtonNC)
-        Case Button07.Name : _legendIndexCurrent = 19 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), _rosePlot.Legend.GroupLabels(0).TxT, _drawOrderCount)
+        Case ButtonSlot026.Name : _ghostAction = 1 : editButton = ButtonSlot026 : AxisHelper.EditTextFormat(editButton, _rosePlot.Labs.Title1(2), StringTable.ReadString(48287), _drawOrderCount) : ButtonSlot027 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case ButtonSlot034.Name : _ghostAction = 2 : editButton = ButtonSlot034 : AxisHelper.EditTextFormat(editButton, _rosePlot.Labs.Title2(2), StringTable.ReadString(48354), _drawOrderCount) : ButtonSlot035 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case ButtonSlot050.Name : _ghostAction = 3 : editButton = ButtonSlot050 : AxisHelper.EditTextFormat(editButton, _rosePlot.Labs.Title1(3), StringTable.ReadString(48421), _drawOrderCount) : ButtonSlot051 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case ButtonSlot032.Name : _ghostAction = 4 : editButton = ButtonSlot032 : AxisHelper.EditTextFormat(editButton, _rosePlot.Labs.Title2(3), StringTable.ReadString(48494), _drawOrderCount) : ButtonSlot033 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case ButtonNC5.Name : _ghostAction = 5 : editButton = ButtonNC5 : AxisHelper.EditTextFormat(editButton, _rosePlot.Labs.Title1(0), StringTable.ReadString(48567), _drawOrderCount) : ButtonNC5 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case ButtonNC3.Name : _ghostAction = 6 : editButton = ButtonNC3 : AxisHelper.EditTextFormat(editButton, _rosePlot.Labs.Title2(0), StringTable.ReadString(48636), _drawOrderCount) : ButtonNC3 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case ButtonSlot108.Name : _ghostAction = 7 : editButton = ButtonSlot108 : AxisHelper.EditTextFormat(editButton, _rosePlot.Labs.Title1(1), StringTable.ReadString(48705), _drawOrderCount) : ButtonNC1 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case ButtonSlot102.Name : _ghostAction = 8 : editButton = ButtonSlot102 : AxisHelper.EditTextFormat(editButton, _rosePlot.Labs.Title2(1), StringTable.ReadString(48776), _drawOrderCount) : ButtonSlot103 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case ButtonSlot024.Name : _ghostAction = 9 : editButton = ButtonSlot024 : AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.Label, StringTable.ReadString(48847), _drawOrderCount) : ButtonSlot025 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case Button96.Name : _ghostAction = 34 : editButton = Button96 : AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.Label2, StringTable.ReadString(48910), _drawOrderCount) : Button97 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case Button05.Name : _ghostAction = 18 : editButton = Button05 : AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), _drawOrderCount) : Button05 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case Button07.Name : _ghostAction = 19 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), _rosePlot.Legend.GroupLabels(0).TxT, _drawOrderCount)
         Case Button06.Name
-          _legendIndexCurrent = 20
+          _ghostAction = 20
           ' The list's SelectedIndex is 0-based and the legend arrays are read one slot higher,
           ' hence the +1. GroupOrder turns a list position into a group index. With no selection,
           ' SelectedIndex is -1 and element 0 is used.
           Dim groupIndex As Integer = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
           AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & groupIndex.ToString & StringTable.ReadString(49740), _rosePlot.Legend.GroupLabels(groupIndex).TxT, _drawOrderCount)
         Case FirstButton.Name
-          _legendIndexCurrent = 21
+          _ghostAction = 21
           Dim groupIndex As Integer = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
           editButton = FirstButton
           AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.GroupLabels(groupIndex).TxT, StringTable.ReadString(49713) & groupIndex.ToString & StringTable.ReadString(49767), _drawOrderCount)
           FirstButton = DirectCast(editButton, RenlevoControls.ButtonNC)
-        Case ButtonSlot28.Name : _legendIndexCurrent = 22 : editButton = ButtonSlot28 : AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.TextLabels(0).TxT, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(49767), _drawOrderCount) : ButtonSlot28 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case ButtonSlot28.Name : _ghostAction = 22 : editButton = ButtonSlot28 : AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.TextLabels(0).TxT, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(49767), _drawOrderCount) : ButtonSlot28 = DirectCast(editButton, RenlevoControls.ButtonNC)
         Case ButtonSlot07.Name
-          _legendIndexCurrent = 23
+          _ghostAction = 23
           ' _groupIds maps the selected list row to the TLab index, and _textItems supplies that
           ' entry's name for the dialog caption.
           Dim textIndex As Integer = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
           editButton = ButtonSlot07
           AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.TextLabels(textIndex).TxT, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(49839) & _textItems(textIndex) & StringTable.ReadString(49844), _drawOrderCount)
           ButtonSlot07 = DirectCast(editButton, RenlevoControls.ButtonNC)
-        Case ButtonSlot27.Name : _legendIndexCurrent = 24 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(49740), _rosePlot.Legend.TextLabels(0).TxT, _drawOrderCount)
+        Case ButtonSlot27.Name : _ghostAction = 24 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(49740), _rosePlot.Legend.TextLabels(0).TxT, _drawOrderCount)
         Case ButtonSlot05.Name
-          _legendIndexCurrent = 25
+          _ghostAction = 25
           Dim textIndex As Integer = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
           AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(49839) & _textItems(textIndex) & StringTable.ReadString(49903), _rosePlot.Legend.TextLabels(textIndex).TxT, _drawOrderCount)
-        Case PrintButton2.Name : _legendIndexCurrent = 26 : editButton = PrintButton2 : AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), _drawOrderCount) : PrintButton = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case PrintButton2.Name : _ghostAction = 26 : editButton = PrintButton2 : AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), _drawOrderCount) : PrintButton = DirectCast(editButton, RenlevoControls.ButtonNC)
         Case ButtonNC6().Name
-          _legendIndexCurrent = 27
+          _ghostAction = 27
           ' _indexesC maps rows of CheckedListBox2 to VLab indexes; _indexesB below does the same
           ' for CheckedListBox1 and SLab.
           Dim lineIndex As Integer = _indexesC(CheckedListBox2().SelectedIndex + 1)
           editButton = ButtonNC6()
           AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.ValueLabels2(lineIndex).TxT, StringTable.ReadString(50023) & lineIndex.ToString & StringTable.ReadString(49767), _drawOrderCount)
           ButtonNC6 = DirectCast(editButton, RenlevoControls.ButtonNC)
-        Case SaveButton.Name : _legendIndexCurrent = 28 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), _rosePlot.Legend.ValueLabels2(0).TxT, _drawOrderCount)
+        Case SaveButton.Name : _ghostAction = 28 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), _rosePlot.Legend.ValueLabels2(0).TxT, _drawOrderCount)
         Case ButtonNC5().Name
-          _legendIndexCurrent = 29
+          _ghostAction = 29
           Dim lineIndex As Integer = _indexesC(CheckedListBox2().SelectedIndex + 1)
           AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & lineIndex.ToString & StringTable.ReadString(49740), _rosePlot.Legend.ValueLabels2(lineIndex).TxT, _drawOrderCount)
-        Case ButtonNC2().Name : _legendIndexCurrent = 30 : editButton = ButtonNC2() : AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), _drawOrderCount) : ButtonNC2 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case ButtonNC2().Name : _ghostAction = 30 : editButton = ButtonNC2() : AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), _drawOrderCount) : ButtonNC2 = DirectCast(editButton, RenlevoControls.ButtonNC)
         Case ButtonSlot52.Name
-          _legendIndexCurrent = 31
+          _ghostAction = 31
           Dim symbolIndex As Integer = _indexesB(CheckedListBox1().SelectedIndex + 1)
           editButton = ButtonSlot52
           AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.SymbolLabels(symbolIndex).TxT, StringTable.ReadString(50216) & symbolIndex.ToString & StringTable.ReadString(49767), _drawOrderCount)
           ButtonSlot52 = DirectCast(editButton, RenlevoControls.ButtonNC)
-        Case ButtonNC1().Name : _legendIndexCurrent = 32 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), _rosePlot.Legend.SymbolLabels(0).TxT, _drawOrderCount)
+        Case ButtonNC1().Name : _ghostAction = 32 : AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), _rosePlot.Legend.SymbolLabels(0).TxT, _drawOrderCount)
         Case ButtonSlot50.Name
-          _legendIndexCurrent = 33
+          _ghostAction = 33
           Dim symbolIndex As Integer = _indexesB(CheckedListBox1().SelectedIndex + 1)
           AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & symbolIndex.ToString & StringTable.ReadString(49740), _rosePlot.Legend.SymbolLabels(symbolIndex).TxT, _drawOrderCount)
         Case Button2.Name
-          _legendIndexCurrent = 35
+          _ghostAction = 35
           Dim groupIndex As Integer = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
           editButton = Button2
           AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.GroupLabels(groupIndex).Title, StringTable.ReadString(50322), _drawOrderCount)
           Button2 = DirectCast(editButton, RenlevoControls.ButtonNC)
         Case Button12.Name
-          _legendIndexCurrent = 36
+          _ghostAction = 36
           Dim groupIndex As Integer = _rosePlot.Legend.GroupOrder(GetCheckedList1().SelectedIndex + 1)
           AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & groupIndex.ToString & StringTable.ReadString(50403), _rosePlot.Legend.GroupLabels(groupIndex).Title, _drawOrderCount)
         Case Button5.Name
-          _legendIndexCurrent = 37
+          _ghostAction = 37
           Dim textIndex As Integer = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
           editButton = Button5
           AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.TextLabels(textIndex).Title, StringTable.ReadString(50430), _drawOrderCount)
           Button52 = DirectCast(editButton, RenlevoControls.ButtonNC)
         Case Button4.Name
-          _legendIndexCurrent = 38
+          _ghostAction = 38
           Dim textIndex As Integer = _groupIds(GetCheckedListBox1().SelectedIndex + 1)
           AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) & _statusText & StringTable.ReadString(50523) & textIndex.ToString & StringTable.ReadString(50403), _rosePlot.Legend.TextLabels(textIndex).Title, _drawOrderCount)
         Case ButtonNC4().Name
-          _legendIndexCurrent = 39
+          _ghostAction = 39
           Dim lineIndex As Integer = _indexesC(CheckedListBox2().SelectedIndex + 1)
           editButton = ButtonNC4()
           AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.ValueLabels2(lineIndex).Title, StringTable.ReadString(50526), _drawOrderCount)
           ButtonNC4 = DirectCast(editButton, RenlevoControls.ButtonNC)
         Case ButtonNC3().Name
-          _legendIndexCurrent = 40
+          _ghostAction = 40
           Dim lineIndex As Integer = _indexesC(CheckedListBox2().SelectedIndex + 1)
           AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) & lineIndex.ToString & StringTable.ReadString(50403), _rosePlot.Legend.ValueLabels2(lineIndex).Title, _drawOrderCount)
         Case ButtonSlot37.Name
-          _legendIndexCurrent = 41
+          _ghostAction = 41
           Dim symbolIndex As Integer = _indexesB(CheckedListBox1().SelectedIndex + 1)
           editButton = ButtonNC4()
           AxisHelper.EditTextFormat(editButton, _rosePlot.Legend.SymbolLabels(symbolIndex).Title, StringTable.ReadString(50526), _drawOrderCount)
           ButtonNC4 = DirectCast(editButton, RenlevoControls.ButtonNC)
         Case ButtonSlot36.Name
-          _legendIndexCurrent = 42
+          _ghostAction = 42
           Dim symbolIndex As Integer = _indexesB(CheckedListBox1().SelectedIndex + 1)
           AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & symbolIndex.ToString & StringTable.ReadString(50403), _rosePlot.Legend.SymbolLabels(symbolIndex).Title, _drawOrderCount)
-        Case Button03.Name : _legendIndexCurrent = 321 : editButton = Button03 : AxisHelper.EditTextFormat(editButton, _rosePlot.Labs.Comments(GetCheckedList4().SelectedIndex + 1), StringTable.ReadString(51897), _drawOrderCount) : Button03 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case Button03.Name : _ghostAction = 321 : editButton = Button03 : AxisHelper.EditTextFormat(editButton, _rosePlot.Labs.Comments(GetCheckedList4().SelectedIndex + 1), StringTable.ReadString(51897), _drawOrderCount) : Button03 = DirectCast(editButton, RenlevoControls.ButtonNC)
         ' These two edit number formats, not text, so no button is passed or stored back.
-        Case NextButton.Name : _legendIndexCurrent = 322 : AxisHelper.EditNumberFormat(StringTable.ReadString(336204), _rosePlot.ReferenceCircleLabelFormat, _drawOrderCount)
-        Case BackButton.Name : _legendIndexCurrent = 323 : AxisHelper.EditNumberFormat(StringTable.ReadString(336263), _rosePlot.MagnitudeLabelFormat, _drawOrderCount)
+        Case NextButton.Name : _ghostAction = 322 : AxisHelper.EditNumberFormat(StringTable.ReadString(336204), _rosePlot.ReferenceCircleLabelFormat, _drawOrderCount)
+        Case BackButton.Name : _ghostAction = 323 : AxisHelper.EditNumberFormat(StringTable.ReadString(336263), _rosePlot.MagnitudeLabelFormat, _drawOrderCount)
 
-        Case Button32.Name : _legendIndexCurrent = 600 : AxisHelper.ShowSymbolFormatDialog(StringTable.ReadString(52278), _rosePlot.Symbols, _drawOrderCount)
+        Case Button32.Name : _ghostAction = 600 : AxisHelper.ShowSymbolFormatDialog(StringTable.ReadString(52278), _rosePlot.Symbols, _drawOrderCount)
         Case SecondButton.Name
           ' Adds a line. ReDim Preserve keeps the existing lines and appends one slot at the new
           ' NumLines.
@@ -314,16 +314,16 @@ Namespace ZENDEZO
           SetListBox1(orderList)
         ' This button only marks the axis range as changed; the redraw at the end does the rest.
         Case RunButton.Name : _axisRangeChanged = 1
-        Case Button22.Name : _legendIndexCurrent = 621 : AxisHelper.ShowSymbolFormatDialog(StringTable.ReadString(336308), _rosePlot.MeanSymbols, _drawOrderCount)
-        Case Button1.Name : _legendIndexCurrent = 622 : AxisHelper.ShowLineFormDialog(StringTable.ReadString(336347), _rosePlot.MeanLines.Line, _rosePlot.MeanLines.LineAddEnds, True, StringTable.ReadString(9382), Enums._SourceType.Symbols, AxisHelper.ToFillGroups(_rosePlot.MeanSymbols), _drawOrderCount, False, 0)
-        Case CloseButton3.Name : _legendIndexCurrent = 624 : AxisHelper.ShowLineFormDialog(StringTable.ReadString(336382), _rosePlot.InteriorObjectsBorders.Line, _rosePlot.InteriorObjectsBorders.LineAddEnds, True, StringTable.ReadString(9382), Enums._SourceType.Symbols, AxisHelper.ToFillGroups(_rosePlot.MeanSymbols), _drawOrderCount, False, 0)
-        Case ApplyButton.Name : _legendIndexCurrent = 625 : AxisHelper.ShowFillDialog(StringTable.ReadString(336409), _rosePlot.InteriorObjectsFills, False, "", Enums._SourceType.Fills, _rosePlot.InteriorObjectsFills, _drawOrderCount, False)
-        Case Button49.Name : _legendIndexCurrent = 631 : editButton = Button49 : AxisHelper.EditTextFormat(editButton, _rosePlot.MagnitudeLabelFont, StringTable.ReadString(336448), _drawOrderCount) : Button49 = DirectCast(editButton, RenlevoControls.ButtonNC)
-        Case Button21.Name : _legendIndexCurrent = 632 : editButton = Button21 : AxisHelper.EditTextFormat(editButton, _rosePlot.ReferenceCircleLabelFont, StringTable.ReadString(336523), _drawOrderCount) : Button21 = DirectCast(editButton, RenlevoControls.ButtonNC)
-        Case Button19.Name : _legendIndexCurrent = 633 : editButton = Button19 : AxisHelper.EditTickmarks(0, editButton, _rosePlot.ReferenceCircle, _rosePlot.ReferenceCircleMajorTickmarkFormat, StringTable.ReadString(336612), 1, _drawOrderCount) : Button19 = DirectCast(editButton, RenlevoControls.ButtonNC)
-        Case Button16.Name : _legendIndexCurrent = 634 : editButton = Button16 : AxisHelper.EditTickmarks(0, editButton, _rosePlot.ReferenceCircle, _rosePlot.ReferenceCircleMinorTickmarkFormat, StringTable.ReadString(336677), 1, _drawOrderCount) : Button16 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case Button22.Name : _ghostAction = 621 : AxisHelper.ShowSymbolFormatDialog(StringTable.ReadString(336308), _rosePlot.MeanSymbols, _drawOrderCount)
+        Case Button1.Name : _ghostAction = 622 : AxisHelper.ShowLineFormDialog(StringTable.ReadString(336347), _rosePlot.MeanLines.Line, _rosePlot.MeanLines.LineAddEnds, True, StringTable.ReadString(9382), Enums._SourceType.Symbols, AxisHelper.ToFillGroups(_rosePlot.MeanSymbols), _drawOrderCount, False, 0)
+        Case CloseButton3.Name : _ghostAction = 624 : AxisHelper.ShowLineFormDialog(StringTable.ReadString(336382), _rosePlot.InteriorObjectsBorders.Line, _rosePlot.InteriorObjectsBorders.LineAddEnds, True, StringTable.ReadString(9382), Enums._SourceType.Symbols, AxisHelper.ToFillGroups(_rosePlot.MeanSymbols), _drawOrderCount, False, 0)
+        Case ApplyButton.Name : _ghostAction = 625 : AxisHelper.ShowFillDialog(StringTable.ReadString(336409), _rosePlot.InteriorObjectsFills, False, "", Enums._SourceType.Fills, _rosePlot.InteriorObjectsFills, _drawOrderCount, False)
+        Case Button49.Name : _ghostAction = 631 : editButton = Button49 : AxisHelper.EditTextFormat(editButton, _rosePlot.MagnitudeLabelFont, StringTable.ReadString(336448), _drawOrderCount) : Button49 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case Button21.Name : _ghostAction = 632 : editButton = Button21 : AxisHelper.EditTextFormat(editButton, _rosePlot.ReferenceCircleLabelFont, StringTable.ReadString(336523), _drawOrderCount) : Button21 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case Button19.Name : _ghostAction = 633 : editButton = Button19 : AxisHelper.EditTickmarks(0, editButton, _rosePlot.ReferenceCircle, _rosePlot.ReferenceCircleMajorTickmarkFormat, StringTable.ReadString(336612), 1, _drawOrderCount) : Button19 = DirectCast(editButton, RenlevoControls.ButtonNC)
+        Case Button16.Name : _ghostAction = 634 : editButton = Button16 : AxisHelper.EditTickmarks(0, editButton, _rosePlot.ReferenceCircle, _rosePlot.ReferenceCircleMinorTickmarkFormat, StringTable.ReadString(336677), 1, _drawOrderCount) : Button16 = DirectCast(editButton, RenlevoControls.ButtonNC)
         ' Unknown buttons reset the code to 0 but still cause a redraw, since ok stays True.
-        Case Else : _legendIndexCurrent = 0
+        Case Else : _ghostAction = 0
 
       End Select
 

@@ -56,34 +56,34 @@ Partial Public NotInheritable Class RosePlotFrm
       commandText = sb.Name
 
       If commandText = Me.ExportSplitButton2.Name Then
-         _legendIndexCurrent = 329
+         _ghostAction = 329
          AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55907), ExportSplitButton2, _rosePlot.PlotData.BackgroundFrame, _rosePlot.PlotData.BackgroundFrameAddEnds, _drawOrderCount)
 
       ElseIf commandText = Me.SplitButton01.Name Then
-         _legendIndexCurrent = 319
+         _ghostAction = 319
          AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55964), SplitButton01, _rosePlot.Legend.Frame, _rosePlot.Legend.FrameAddEnds, _drawOrderCount)
 
       ElseIf commandText = Me.SplitButton.Name Then
          ' The title and the Line entry both use the 1-based number, so the user sees the same
          ' "Line n" text as in the list.
          number = CheckedList2.SelectedIndex + 1
-         _legendIndexCurrent = 320
+         _ghostAction = 320
          AxisHelper.ShowLineStyleDialog(StringTable.ReadString(56013) & number.ToString & StringTable.ReadString(55239), SplitButton, _rosePlot.Line(number).Line, _rosePlot.Line(number).LineAddEnds, _drawOrderCount)
 
       ElseIf commandText = Me.SplitButton12.Name Then
-         _legendIndexCurrent = 623
+         _ghostAction = 623
          AxisHelper.ShowLineStyleDialog(StringTable.ReadString(336987), SplitButton12, _rosePlot.ReferenceCircle, _rosePlot.ReferenceCircleAddEnds, _drawOrderCount)
 
       ElseIf commandText = Me.SplitButton36.Name Then
-         _legendIndexCurrent = 626
+         _ghostAction = 626
          AxisHelper.ShowLineStyleDialog(StringTable.ReadString(337044), SplitButton36, _rosePlot.MagnitudeCircles, _rosePlot.MagnitudeCirclesAddEnds, _drawOrderCount)
 
       ElseIf commandText = Me.SplitButton44.Name Then
-         _legendIndexCurrent = 627
+         _ghostAction = 627
          AxisHelper.ShowLineStyleDialog(StringTable.ReadString(337101), SplitButton44, _rosePlot.MagnitudeLine, _rosePlot.MagnitudeLineAddEnds, _drawOrderCount)
 
       ElseIf commandText = Me.ExportSplitButton.Name Then
-         _legendIndexCurrent = 628
+         _ghostAction = 628
          AxisHelper.ShowLineStyleDialog(StringTable.ReadString(337144), ExportSplitButton, _rosePlot.RadialAxesLine, _rosePlot.RadialAxesLineAddEnds, _drawOrderCount)
 
       End If
@@ -140,23 +140,23 @@ Partial Public NotInheritable Class RosePlotFrm
       commandText = sb.Name
 
       If commandText = Me.SplitButtonSlot054.Name Then
-         _legendIndexCurrent = 44
+         _ghostAction = 44
          PlotRenderer3.EditFill(SplitButtonSlot054, _rosePlot.PlotData.BackgroundFill, _drawOrderCount)
 
       ElseIf commandText = Me.SplitButtonSlot052.Name Then
-         _legendIndexCurrent = 45
+         _ghostAction = 45
          PlotRenderer3.EditFill(SplitButtonSlot052, _rosePlot.PlotData.InteriorFill, _drawOrderCount)
 
       ElseIf commandText = Me.SplitButton02.Name Then
-         _legendIndexCurrent = 43
+         _ghostAction = 43
          PlotRenderer3.EditFill(SplitButton02, _rosePlot.Legend.Fill, _drawOrderCount)
 
       ElseIf commandText = Me.SplitButton3.Name Then
-         _legendIndexCurrent = 629
+         _ghostAction = 629
          PlotRenderer3.EditFill(SplitButton3, _rosePlot.AlternateBinFill1, _drawOrderCount)
 
       ElseIf commandText = Me.SplitButton1.Name Then
-         _legendIndexCurrent = 630
+         _ghostAction = 630
          PlotRenderer3.EditFill(SplitButton1, _rosePlot.AlternateBinFill2, _drawOrderCount)
 
       End If
@@ -206,7 +206,7 @@ Partial Public NotInheritable Class RosePlotFrm
       If commandText = Me.ExtraSymbolSplitButton.Name Then
          Dim number As Integer
          number = CheckedList3.SelectedIndex + 1
-         _legendIndexCurrent = 46
+         _ghostAction = 46
          ' Records which extra symbol group was edited, using the same 1-based number as the group
          ' index.
          _counterA = number

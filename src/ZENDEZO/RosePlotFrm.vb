@@ -691,7 +691,7 @@ Partial Public NotInheritable Class RosePlotFrm
     ''' These counters start at 0 until set.
     ''' </summary>
     Private _entryCount As Integer
-    Private _legendIndexCurrent As Integer
+    Private _ghostAction As Integer
     ''' <summary>
     ''' From here on, Friend fields can be read and written by any code in the assembly, not only by
     ''' this form's handlers, so their values may change from outside the form.

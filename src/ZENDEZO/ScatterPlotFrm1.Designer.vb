@@ -1041,7 +1041,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
     Private _labelTexts() As String
     Private _buttonTexts() As String
     Private _intFieldB As Integer
-    Private _intFieldC As Integer
+    Private _ghostAction As Integer
     Friend _intFieldE As Integer
     Friend _axisParmsX As Reporting.LegendStructures.AxisParmsType
     Friend _axisParmsY As Reporting.LegendStructures.AxisParmsType

@@ -9,7 +9,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Undoes the pending edit to one chart element. _intFieldC picks the element, and the saved
+    ''' Undoes the pending edit to one chart element. _ghostAction picks the element, and the saved
     ''' field that matches its kind is put back into _scatterPlot through Clone. That field is
     ''' _textLineData, _fillData, _symbolData, _lineGroups, _lineAddEnds or another like them. Only
     ''' the saved field that the chosen case reads has to hold the earlier state; this method reads
@@ -26,7 +26,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
         ' cover lines and frames, 461 and 462 the data label, and 600 to 633 fitted lines and
         ' their fills. A code with no Case here, such as 51 or 620, restores nothing, but the
         ' redraw below still runs.
-        Select Case _intFieldC
+        Select Case _ghostAction
             ' Title slots are not taken in code order. Codes 1 and 2 write slot 2, 3 and 4 slot 3,
             ' 5 and 6 slot 0, and 7 and 8 slot 1. Odd codes go to Title1 and even codes to Title2.
             ' Codes 101 to 108 repeat the same mapping.

@@ -21,7 +21,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 
   ''' <summary>
   ''' Opens the line style dialog for whichever split button raised the event. Each case sets its
-  ''' own code in _intFieldC before the dialog runs.
+  ''' own code in _ghostAction before the dialog runs.
   ''' </summary>
   Private Sub OnItemEditRequested(sender As Object, e As EventArgs)
     Dim Selected As RenlevoControls.SplitButton
@@ -33,50 +33,50 @@ Partial Public NotInheritable Class ScatterPlotFrm1
     Select Case Selected.Name
 
       Case ApplySplitButton.Name '1
-        _intFieldC = 300
+        _ghostAction = 300
         Call AxisHelper.ShowLineStyleDialog(GridLinesCheckBox.Text & StringTable.ReadString(55239), ApplySplitButton, _scatterPlot.Line45.Line, _scatterPlot.Line45.LineAddEnds, _editorFlags)
 
       Case SplitButton1.Name '2
-        _intFieldC = 301
+        _ghostAction = 301
         Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55254), SplitButton1, _scatterPlot.Axis(0).Line, _scatterPlot.Axis(0).LineAddEnds, _editorFlags)
 
       Case SplitButtonSlot08.Name '3
-        _intFieldC = 302
+        _ghostAction = 302
         Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55297), SplitButtonSlot08, _scatterPlot.Axis(1).Line, _scatterPlot.Axis(1).LineAddEnds, _editorFlags)
 
       Case SplitButtonSlot09.Name '4
-        _intFieldC = 303
+        _ghostAction = 303
         Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55342), SplitButtonSlot09, _scatterPlot.Axis(2).Line, _scatterPlot.Axis(2).LineAddEnds, _editorFlags)
 
       Case SplitButton2.Name '5
-        _intFieldC = 304
+        _ghostAction = 304
         Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55383), SplitButton2, _scatterPlot.Axis(3).Line, _scatterPlot.Axis(3).LineAddEnds, _editorFlags)
 
       Case SplitButton6.Name '6
-        _intFieldC = 305
+        _ghostAction = 305
         Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55430), SplitButton6, _scatterPlot.Axis(0).GridMajor.Line, _scatterPlot.Axis(0).GridMajor.LineAddEnds, _editorFlags)
         ' The dialog edits only the Axis(0) major grid line. Axis(1) then takes a clone of it, so
         ' both axes keep the same major grid style.
         _scatterPlot.Axis(1).GridMajor.Line = _scatterPlot.Axis(0).GridMajor.Line.Clone()
 
       Case SplitButton5.Name '7
-        _intFieldC = 306
+        _ghostAction = 306
         Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55499), SplitButton5, _scatterPlot.Axis(0).GridMinor.Line, _scatterPlot.Axis(0).GridMinor.LineAddEnds, _editorFlags)
         ' Same pairing as the major grid: the Axis(0) minor grid style is cloned onto Axis(1).
         _scatterPlot.Axis(1).GridMinor.Line = _scatterPlot.Axis(0).GridMinor.Line.Clone()
 
 
       Case SplitButton4.Name '8
-        _intFieldC = 309
+        _ghostAction = 309
         Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55568), SplitButton4, _scatterPlot.GridLine1(1).Line, _scatterPlot.GridLine1(1).LineAddEnds, _editorFlags)
 
       Case SplitButton3.Name '9
-        _intFieldC = 310
+        _ghostAction = 310
         Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55635), SplitButton3, _scatterPlot.GridLine2(1).Line, _scatterPlot.GridLine2(1).LineAddEnds, _editorFlags)
 
 
       Case SplitButton10.Name '10
-        _intFieldC = 307
+        _ghostAction = 307
         Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55702), SplitButton10, _scatterPlot.Axis(3).GridMajor.Line, _scatterPlot.Axis(3).GridMajor.LineAddEnds, _editorFlags)
         ' Here the direction is reversed: Axis(3) is the one edited, and Axis(2) receives the
         ' clone.
@@ -84,35 +84,35 @@ Partial Public NotInheritable Class ScatterPlotFrm1
 
 
       Case SplitButton9.Name '11
-        _intFieldC = 308
+        _ghostAction = 308
         Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55771), SplitButton9, _scatterPlot.Axis(3).GridMinor.Line, _scatterPlot.Axis(3).GridMinor.LineAddEnds, _editorFlags)
         ' Axis(3) is the source for the minor grid as well, and Axis(2) gets its clone.
         _scatterPlot.Axis(2).GridMinor.Line = _scatterPlot.Axis(3).GridMinor.Line.Clone()
 
 
       Case SplitButton8.Name '12
-        _intFieldC = 311
+        _ghostAction = 311
         Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55568), SplitButton8, _scatterPlot.GridLine1(0).Line, _scatterPlot.GridLine1(0).LineAddEnds, _editorFlags)
 
       Case SplitButton7.Name '13
-        _intFieldC = 312
+        _ghostAction = 312
         Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55840), SplitButton7, _scatterPlot.GridLine2(0).Line, _scatterPlot.GridLine2(0).LineAddEnds, _editorFlags)
 
       Case SplitButton12.Name '14
-        _intFieldC = 329
+        _ghostAction = 329
         Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55907), SplitButton12, _scatterPlot.PD.BackgroundFrame, _scatterPlot.PD.BackgroundFrameAddEnds, _editorFlags)
 
       Case ExportSplitButton.Name '15
-        _intFieldC = 319
+        _ghostAction = 319
         Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55964), ExportSplitButton, _scatterPlot.Legend.Frame, _scatterPlot.Legend.FrameAddEnds, _editorFlags)
 
       Case SplitA.Name '16
         I = SelectedSeriesListBox.SelectedIndex + 1
-        _intFieldC = 320
+        _ghostAction = 320
         Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(56013) & I.ToString & StringTable.ReadString(55239), SplitA, _scatterPlot.Line(I).Line, _scatterPlot.Line(I).LineAddEnds, _editorFlags)
 
       Case SplitButtonA.Name '17
-        _intFieldC = 328
+        _ghostAction = 328
         Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(56044), SplitButtonA, _scatterPlot.Sun.Line, _scatterPlot.Sun.LineAddEnds, _editorFlags)
 
     End Select
@@ -156,21 +156,21 @@ Partial Public NotInheritable Class ScatterPlotFrm1
     Selected = sender
     Select Case Selected.Name
       Case SplitButton02.Name
-        _intFieldC = 44
+        _ghostAction = 44
         Call PlotRenderer3.EditFill(SplitButton02, _scatterPlot.PD.BackgroundFill, _editorFlags)
 
       Case SplitButton01.Name
-        _intFieldC = 45
+        _ghostAction = 45
         Call PlotRenderer3.EditFill(SplitButton01, _scatterPlot.PD.InteriorFill, _editorFlags)
 
 
       Case PrintSplitButton.Name
-        _intFieldC = 43
+        _ghostAction = 43
         Call PlotRenderer3.EditFill(PrintSplitButton, _scatterPlot.Legend.Fill, _editorFlags)
 
 
       Case ExportSplitButton2.Name
-        _intFieldC = 50
+        _ghostAction = 50
         Call PlotRenderer3.EditFill(ExportSplitButton2, _scatterPlot.Line45Fill, _editorFlags)
     End Select
 
@@ -214,8 +214,8 @@ Partial Public NotInheritable Class ScatterPlotFrm1
     Select Case Selected.Name
       Case SplitB.Name
         Dim Z As Integer = AvailableSeriesListBox.SelectedIndex + 1
-        _intFieldC = 46
-        ' _intFieldK keeps the group number next to the code in _intFieldC for the symbol edit.
+        _ghostAction = 46
+        ' _intFieldK keeps the group number next to the code in _ghostAction for the symbol edit.
         _intFieldK = Z
 
         Call PlotRenderer3.EditSymbol(_scatterPlot.ExtraSymbols.Group(Z), StringTable.ReadString(56079) & Z.ToString, _editorFlags)

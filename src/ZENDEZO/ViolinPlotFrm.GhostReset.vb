@@ -6,14 +6,14 @@ Partial Public NotInheritable Class ViolinPlotFrm
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Resets the plot element selected by _currentStep to its default format and then redraws.
+    ''' Resets the plot element selected by _ghostAction to its default format and then redraws.
     ''' Each reset copies a template field of the matching type: text, fill, fill groups, line
     ''' groups, line ends, symbols, tick marks, number format, axis or meta.
     ''' </summary>
     Sub GhostReset()
         ' There is no Case Else. A step not listed here changes nothing, but the plot is still
         ' redrawn below.
-        Select Case _currentStep
+        Select Case _ghostAction
             Case 1
                 ' Every case assigns the result of Clone() and never the template reference
                 ' itself. CType throws InvalidCastException if Clone() returns an object of
@@ -637,7 +637,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 ' The segment index is the step minus 540. Step 541 resets Seg(1) and step 555
                 ' resets Seg(15), so Seg must have at least 16 entries, counting from 0. Seg(0) is
                 ' never reset here.
-                _violinPlot.PTile.Seg(_currentStep - 540).FillGroups =
+                _violinPlot.PTile.Seg(_ghostAction - 540).FillGroups =
                                         CType(FillGroupsParms.Clone(), FillGroupsStructure)
 
             Case 556

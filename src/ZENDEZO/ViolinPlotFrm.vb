@@ -1218,7 +1218,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
     ''' same, but FileName.Length throws on Nothing.
     ''' </summary>
     Friend FileName As String
-    Dim _currentStep As Integer
+    Dim _ghostAction As Integer
 
     ''' <summary>
     ''' An enum field starts at the underlying value 0, and that value is held even when no member
