@@ -103,77 +103,77 @@ Partial Public NotInheritable Class BarChart3DFrm
         ' editor instead of taking a list position.
         Select Case ButtonName.Name
             Case GetSplitButton3().Name
-                ' ActiveTopicId is assigned before EditColor is called, so it already holds this
+                ' _ghostAction is assigned before EditColor is called, so it already holds this
                 ' button's value while the editor is open. Walls use 70 to 75 and fill strips 77
                 ' to 79, in index order.
-                ActiveTopicId = 43
+                _ghostAction = 43
                 TempButton = GetSplitButton3()
                 PlotRenderer3.EditColor(TempButton, Chart.Legend.Fill.SolidColor, FormType)
                 SetSplitButton32(CType(TempButton, SplitButton))
             Case GetSlot02().Name
-                ActiveTopicId = 44
+                _ghostAction = 44
                 TempButton = GetSlot02()
                 PlotRenderer3.EditColor(TempButton, Chart.PD.BackgroundFill.SolidColor, FormType)
                 SetSlot02(CType(TempButton, SplitButton))
             Case GetSplitButton2().Name
-                ActiveTopicId = 45
+                _ghostAction = 45
                 TempButton = GetSplitButton2()
                 PlotRenderer3.EditColor(TempButton, Chart.PD.InteriorFill.SolidColor, FormType)
                 SetSplitButton2(CType(TempButton, SplitButton))
             Case SplitButton7.Name
-                ActiveTopicId = 70
+                _ghostAction = 70
                 TempButton = SplitButton7
                 PlotRenderer3.EditColor(TempButton, Chart.Wall(0).FillFormat.Fill.SolidColor, FormType)
                 SplitButton7 = CType(TempButton, SplitButton)
             Case SplitButton5.Name
-                ActiveTopicId = 71
+                _ghostAction = 71
                 TempButton = SplitButton5
                 PlotRenderer3.EditColor(TempButton, Chart.Wall(1).FillFormat.Fill.SolidColor, FormType)
                 SplitButton5 = CType(TempButton, SplitButton)
             Case SplitButton3.Name
-                ActiveTopicId = 72
+                _ghostAction = 72
                 TempButton = SplitButton3
                 PlotRenderer3.EditColor(TempButton, Chart.Wall(2).FillFormat.Fill.SolidColor, FormType)
                 SplitButton3 = CType(TempButton, SplitButton)
             Case SplitButton1.Name
-                ActiveTopicId = 73
+                _ghostAction = 73
                 TempButton = SplitButton1
                 PlotRenderer3.EditColor(TempButton, Chart.Wall(3).FillFormat.Fill.SolidColor, FormType)
                 SplitButton1 = CType(TempButton, SplitButton)
             Case SplitButtonControl02.Name
-                ActiveTopicId = 74
+                _ghostAction = 74
                 TempButton = SplitButtonControl02
                 PlotRenderer3.EditColor(TempButton, Chart.Wall(4).FillFormat.Fill.SolidColor, FormType)
                 SplitButtonControl02 = CType(TempButton, SplitButton)
             Case SplitButtonControl04.Name
-                ActiveTopicId = 75
+                _ghostAction = 75
                 TempButton = SplitButtonControl04
                 PlotRenderer3.EditColor(TempButton, Chart.Wall(5).FillFormat.Fill.SolidColor, FormType)
                 SplitButtonControl04 = CType(TempButton, SplitButton)
 
             Case Light_Color_Button().Name
-                ActiveTopicId = 76
+                _ghostAction = 76
                 TempButton = Light_Color_Button()
                 PlotRenderer3.EditColor(TempButton, Chart.CustomLightColor.SolidColor, FormType)
                 SetSplitButton1(CType(TempButton, SplitButton))
                 'Fill Strip Colors
             Case GetSlot08().Name
-                ActiveTopicId = 77
+                _ghostAction = 77
                 TempButton = GetSlot08()
                 PlotRenderer3.EditColor(TempButton, Chart.FillStrip(0).FillFormat.Fill.SolidColor, FormType)
                 SetSlot08(CType(TempButton, SplitButton))
             Case GetSlot17().Name
-                ActiveTopicId = 78
+                _ghostAction = 78
                 TempButton = GetSlot17()
                 PlotRenderer3.EditColor(TempButton, Chart.FillStrip(1).FillFormat.Fill.SolidColor, FormType)
                 SetSlot17(CType(TempButton, SplitButton))
             Case GetSlot28().Name
-                ActiveTopicId = 79
+                _ghostAction = 79
                 TempButton = GetSlot28()
                 PlotRenderer3.EditColor(TempButton, Chart.FillStrip(2).FillFormat.Fill.SolidColor, FormType)
                 SetSlot28(CType(TempButton, SplitButton))
             Case GetSplitButton1().Name
-                ActiveTopicId = 80
+                _ghostAction = 80
                 TempButton = GetSplitButton1()
                 PlotRenderer3.EditColor(TempButton, Chart.ReferenceValueFill.SolidColor, FormType)
                 SetSplitButton12(CType(TempButton, SplitButton))

@@ -9,7 +9,7 @@ Partial Public NotInheritable Class BarChart3DFrm
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Puts the saved style back onto the chart element picked by ActiveTopicId, then redraws. The
+    ''' Puts the saved style back onto the chart element picked by _ghostAction, then redraws. The
     ''' saved fields are only read here. Each case hands the chart the result of Clone, not the
     ''' field itself.
     ''' </summary>
@@ -18,7 +18,7 @@ Partial Public NotInheritable Class BarChart3DFrm
         ' An id with no case here changes nothing, but the chart is still redrawn below. Several
         ' targets can be reached from more than one id, so look for every case that writes a
         ' target before changing it.
-        Select Case ActiveTopicId
+        Select Case _ghostAction
 
             ' Odd ids 1 to 7 write Title1 and even ids 2 to 8 write Title2. The slot order is not
             ' ascending: ids 1-2 use slot 3, 3-4 slot 2, 5-6 slot 0 and 7-8 slot 1. Ids 101 to 108

@@ -638,7 +638,7 @@ Partial Public NotInheritable Class BarChart3DFrm
     ''' This is Friend, so any code in the assembly can set it. Until then it is Nothing.
     ''' </summary>
     Friend _fileName As String
-    Private ActiveTopicId As Integer
+    Private _ghostAction As Integer
     ''' <summary>
     ''' Until it is assigned, this holds the _FormType value 0, whether or not the enum names a
     ''' member with that value.

@@ -9,7 +9,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 #Region " Line Buttons "
     ''' <summary>
     ''' This is the shared handler for the line-style split buttons. The sender's Name picks the
-    ''' plot line to edit and the code stored in SelectedItemCode, and the button is handed back
+    ''' plot line to edit and the code stored in _ghostAction, and the button is handed back
     ''' through its setter after the dialog.
     ''' </summary>
     Private Sub EditLineSelection(ByVal d As Object, ByVal e As System.EventArgs)
@@ -24,37 +24,37 @@ Partial Public NotInheritable Class DemingRegPlotFrm
         ' matching case.
         Select Case d1.Name
             Case GetSplitButton13().Name
-                SelectedItemCode = 300
+                _ghostAction = 300
                 title = CheckBoxNC8.Text & Reporting.StringTable.ReadString(55239)
                 btn = GetSplitButton13()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.Line45.Line, Plot.Line45.LineAddEnds, LineDrawMode)
                 SplitButton1 = CType(btn, RenlevoControls.SplitButton)
             Case ExportSplitButton().Name
-                SelectedItemCode = 301
+                _ghostAction = 301
                 title = Reporting.StringTable.ReadString(55254)
                 btn = ExportSplitButton()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.Axis(0).Line, Plot.Axis(0).LineAddEnds, LineDrawMode)
                 ExportSplitButton = CType(btn, RenlevoControls.SplitButton)
             Case GetSplitButton1().Name
-                SelectedItemCode = 302
+                _ghostAction = 302
                 title = Reporting.StringTable.ReadString(55297)
                 btn = GetSplitButton1()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.Axis(1).Line, Plot.Axis(1).LineAddEnds, LineDrawMode)
                 SplitButton12 = CType(btn, RenlevoControls.SplitButton)
             Case GetSplitButton2().Name
-                SelectedItemCode = 303
+                _ghostAction = 303
                 title = Reporting.StringTable.ReadString(55342)
                 btn = GetSplitButton2()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.Axis(2).Line, Plot.Axis(2).LineAddEnds, LineDrawMode)
                 SplitButton22 = CType(btn, RenlevoControls.SplitButton)
             Case PrintSplitButton().Name
-                SelectedItemCode = 304
+                _ghostAction = 304
                 title = Reporting.StringTable.ReadString(55383)
                 btn = PrintSplitButton()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.Axis(3).Line, Plot.Axis(3).LineAddEnds, LineDrawMode)
                 PrintSplitButton = CType(btn, RenlevoControls.SplitButton)
             Case ViewSplitButton().Name
-                SelectedItemCode = 305
+                _ghostAction = 305
                 title = Reporting.StringTable.ReadString(55430)
                 btn = ViewSplitButton()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.Axis(0).GridMajor.Line, Plot.Axis(0).GridMajor.LineAddEnds, LineDrawMode)
@@ -64,7 +64,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                 ' other.
                 Plot.Axis(1).GridMajor.Line = CType(Plot.Axis(0).GridMajor.Line.Clone(), Reporting.LegendStructures.LineGroupsStructure)
             Case ZoomSplitButton().Name
-                SelectedItemCode = 306
+                _ghostAction = 306
                 title = Reporting.StringTable.ReadString(55499)
                 btn = ZoomSplitButton()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.Axis(0).GridMinor.Line, Plot.Axis(0).GridMinor.LineAddEnds, LineDrawMode)
@@ -73,19 +73,19 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                 ' after the dialog closes.
                 Plot.Axis(1).GridMinor.Line = CType(Plot.Axis(0).GridMinor.Line.Clone(), Reporting.LegendStructures.LineGroupsStructure)
             Case CopySplitButton().Name
-                SelectedItemCode = 309
+                _ghostAction = 309
                 title = Reporting.StringTable.ReadString(55568)
                 btn = CopySplitButton()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.GridLine1(1).Line, Plot.GridLine1(1).LineAddEnds, LineDrawMode)
                 CopySplitButton = CType(btn, RenlevoControls.SplitButton)
             Case SaveSplitButton().Name
-                SelectedItemCode = 310
+                _ghostAction = 310
                 title = Reporting.StringTable.ReadString(55635)
                 btn = SaveSplitButton()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.GridLine2(1).Line, Plot.GridLine2(1).LineAddEnds, LineDrawMode)
                 SaveSplitButton = CType(btn, RenlevoControls.SplitButton)
             Case LayoutSplitButton().Name
-                SelectedItemCode = 307
+                _ghostAction = 307
                 title = Reporting.StringTable.ReadString(55702)
                 btn = LayoutSplitButton()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.Axis(3).GridMajor.Line, Plot.Axis(3).GridMajor.LineAddEnds, LineDrawMode)
@@ -94,7 +94,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                 ' so the clone must come after the dialog.
                 Plot.Axis(2).GridMajor.Line = CType(Plot.Axis(3).GridMajor.Line.Clone(), Reporting.LegendStructures.LineGroupsStructure)
             Case HistorySplitButton().Name
-                SelectedItemCode = 308
+                _ghostAction = 308
                 title = Reporting.StringTable.ReadString(55771)
                 btn = HistorySplitButton()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.Axis(3).GridMinor.Line, Plot.Axis(3).GridMinor.LineAddEnds, LineDrawMode)
@@ -103,7 +103,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                 ' edit on axis 2 would not survive.
                 Plot.Axis(2).GridMinor.Line = CType(Plot.Axis(3).GridMinor.Line.Clone(), Reporting.LegendStructures.LineGroupsStructure)
             Case HelpSplitButton().Name
-                SelectedItemCode = 311
+                _ghostAction = 311
                 ' This is the same title string as the GridLine1(1) button. Only the index passed
                 ' to the dialog differs.
                 title = Reporting.StringTable.ReadString(55568)
@@ -111,19 +111,19 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.GridLine1(0).Line, Plot.GridLine1(0).LineAddEnds, LineDrawMode)
                 HelpSplitButton = CType(btn, RenlevoControls.SplitButton)
             Case ToolsSplitButton().Name
-                SelectedItemCode = 312
+                _ghostAction = 312
                 title = Reporting.StringTable.ReadString(55840)
                 btn = ToolsSplitButton()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.GridLine2(0).Line, Plot.GridLine2(0).LineAddEnds, LineDrawMode)
                 ToolsSplitButton = CType(btn, RenlevoControls.SplitButton)
             Case GetSplitButton14().Name
-                SelectedItemCode = 329
+                _ghostAction = 329
                 title = Reporting.StringTable.ReadString(55907)
                 btn = GetSplitButton14()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.PlotData.BackgroundFrame, Plot.PlotData.BackgroundFrameAddEnds, LineDrawMode)
                 SplitButton2 = CType(btn, RenlevoControls.SplitButton)
             Case GetSplitButton32().Name
-                SelectedItemCode = 319
+                _ghostAction = 319
                 title = Reporting.StringTable.ReadString(55964)
                 btn = GetSplitButton32()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.Legend.Frame, Plot.Legend.FrameAddEnds, LineDrawMode)
@@ -133,7 +133,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                 ' (0-based 2) edits Plot.Line(3). With nothing selected SelectedIndex is -1, so
                 ' index becomes 0.
                 index = GetCheckedListBox05().SelectedIndex + 1
-                SelectedItemCode = 320
+                _ghostAction = 320
                 ' The title is prefix, then the 1-based line number, then suffix, e.g. the second
                 ' list entry shows 2.
                 title = Reporting.StringTable.ReadString(56013) & index.ToString() & Reporting.StringTable.ReadString(55239)
@@ -141,7 +141,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.Line(index).Line, Plot.Line(index).LineAddEnds, LineDrawMode)
                 SplitButton13 = CType(btn, RenlevoControls.SplitButton)
             Case SplitButton1().Name
-                SelectedItemCode = 328
+                _ghostAction = 328
                 title = Reporting.StringTable.ReadString(56044)
                 btn = SplitButton1()
                 Reporting.AxisHelper.ShowLineStyleDialog(title, btn, Plot.SunFlower.Line, Plot.SunFlower.LineAddEnds, LineDrawMode)
@@ -190,7 +190,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
     End Sub
 
     ''' <summary>
-    ''' A click on the button body opens the fill editor for the matching fill. SelectedItemCode
+    ''' A click on the button body opens the fill editor for the matching fill. _ghostAction
     ''' records which fill it was.
     ''' </summary>
     Private Sub HandleFillColorClick(ByVal d As Object, ByVal e As System.EventArgs)
@@ -199,18 +199,18 @@ Partial Public NotInheritable Class DemingRegPlotFrm
         d1 = d
         Select Case d1.Name
             Case SplitButtonSlot02.Name
-                SelectedItemCode = 44
+                _ghostAction = 44
                 Reporting.PlotRenderer3.EditFill(SplitButtonSlot02, Plot.PlotData.BackgroundFill, LineDrawMode)
             Case SplitButtonSlot01.Name
-                SelectedItemCode = 45
+                _ghostAction = 45
                 Reporting.PlotRenderer3.EditFill(SplitButtonSlot01, Plot.PlotData.InteriorFill, LineDrawMode)
             Case GetSplitButton38().Name
-                SelectedItemCode = 43
+                _ghostAction = 43
                 btn = GetSplitButton38()
                 Reporting.PlotRenderer3.EditFill(btn, Plot.Legend.Fill, LineDrawMode)
                 SplitButton39 = CType(btn, RenlevoControls.SplitButton)
             Case GetSplitButton23().Name
-                SelectedItemCode = 50
+                _ghostAction = 50
                 btn = GetSplitButton23()
                 Reporting.PlotRenderer3.EditFill(btn, Plot.Line45Fill, LineDrawMode)
                 SplitButton23 = CType(btn, RenlevoControls.SplitButton)
@@ -252,7 +252,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
         Select Case d1.Name
             Case GetSplitButton22().Name
                 index = GetCheckedListBox06().SelectedIndex + 1
-                SelectedItemCode = 46
+                _ghostAction = 46
                 _valueF = index
                 ' The editor title ends with the same 1-based number used to pick the group.
                 Reporting.PlotRenderer3.EditSymbol(Plot.ExtraSymbols.Group(index), Reporting.StringTable.ReadString(56079) & index.ToString(), LineDrawMode)

@@ -6,7 +6,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
 
 #Region "Ghost Routine"
     ''' <summary>
-    ''' Puts back the plot element chosen by SelectedItemCode from the snapshot field saved for it,
+    ''' Puts back the plot element chosen by _ghostAction from the snapshot field saved for it,
     ''' then hides the selection boxes. The snapshot field for that code must hold a value. Calling
     ''' Clone on Nothing throws a NullReferenceException before anything is restored or hidden.
     ''' DirectCast throws an InvalidCastException if Clone returns an object of another type. A code
@@ -14,7 +14,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
     ''' </summary>
     Public Sub GhostReset()
 
-        Select Case SelectedItemCode
+        Select Case _ghostAction
             ' Odd codes from 1 to 8 restore Title1 and even codes restore Title2. The slots are
             ' visited in the order 2, 3, 0, 1, so code 5 restores Title1(0) and code 8 restores
             ' Title2(1).

@@ -1013,7 +1013,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
     Private _labelTexts As String()
     Private _buttonTexts As String()
     Private _counterA As Integer
-    Private SelectedItemCode As Integer
+    Private _ghostAction As Integer
     ''' <summary>
     ''' Friend members are reachable from all code in this assembly. Renaming or retyping
     ''' _settingCount or the other Friend fields below can break code outside this form. The Private

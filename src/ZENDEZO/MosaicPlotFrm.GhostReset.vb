@@ -3,7 +3,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Puts back the saved formatting picked by _currentActionCode and then redraws. Each branch
+    ''' Puts back the saved formatting picked by _ghostAction and then redraws. Each branch
     ''' assigns a Clone of the saved value (TextLineData, FillData, SymbolData, TickmarkData,
     ''' NumberFormatData, LineGroupsData, LineAddEnds, and so on) to the one plot part that the code
     ''' names.
@@ -14,7 +14,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
 
         ' A code with no Case here restores nothing. The plot is still redrawn below, so an
         ' unknown code only causes a redraw.
-        Select Case _currentActionCode
+        Select Case _ghostAction
 
             ' Codes 1 to 8 alternate between Title1 and Title2 in the index order 2, 2, 3, 3, 0,
             ' 0, 1, 1. Codes 101 to 108 use the same mapping, so keep the two blocks in step.

@@ -9,7 +9,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
 	
 	''' <summary>
 	''' Dispatches on the clicked button's Name, so sender must be a Button and every button wired
-	''' here needs a distinct Name. Each dialog case stores its own _currentActionCode before
+	''' here needs a distinct Name. Each dialog case stores its own _ghostAction before
 	''' calling the helper.
 	''' </summary>
 	Private Sub HandleOptionButtonClick(sender As Object, e As System.EventArgs)
@@ -29,141 +29,141 @@ Partial Public NotInheritable Class MosaicPlotFrm
 			
 			Select Case CType(sender, System.Windows.Forms.Button).Name
 				Case Button36.Name
-					_currentActionCode = 101
+					_ghostAction = 101
 					AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47473), MosaicPlot.Labs.Title1(2), FormKind)
 				Case Button38.Name
-					_currentActionCode = 102
+					_ghostAction = 102
 					AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47510), MosaicPlot.Labs.Title2(2), FormKind)
 				Case Button37.Name
-					_currentActionCode = 103
+					_ghostAction = 103
 					AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47547), MosaicPlot.Labs.Title1(3), FormKind)
 				Case Button35.Name
-					_currentActionCode = 104
+					_ghostAction = 104
 					AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47590), MosaicPlot.Labs.Title2(3), FormKind)
 				Case Button62.Name
-					_currentActionCode = 105
+					_ghostAction = 105
 					AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47633), MosaicPlot.Labs.Title1(0), FormKind)
 				Case Button44.Name
-					_currentActionCode = 106
+					_ghostAction = 106
 					AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47672), MosaicPlot.Labs.Title2(0), FormKind)
 				Case Button27.Name
-					_currentActionCode = 107
+					_ghostAction = 107
 					AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47711), MosaicPlot.Labs.Title1(1), FormKind)
 				Case Button53.Name
-					_currentActionCode = 108
+					_ghostAction = 108
 					AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47752), MosaicPlot.Labs.Title2(1), FormKind)
 				Case Button342.Name
-					_currentActionCode = 109
+					_ghostAction = 109
 					' The kind value depends on Orientation. With Orientation 0, axes 0 and 1 use
 					' 12 and axes 2 and 3 use 10; any other orientation swaps the two values
 					' between the axis pairs.
 					If MosaicPlot.PD.Orientation = 0 Then axis1Kind = 12 Else axis1Kind = 10
 					AxisHelper.EditTextLine(0, axis1Kind, StringTable.ReadString(86689), MosaicPlot.Axis(0).Label, FormKind)
 				Case Button47.Name
-					_currentActionCode = 110
+					_ghostAction = 110
 					If MosaicPlot.PD.Orientation = 0 Then axis2Kind = 12 Else axis2Kind = 10
 					AxisHelper.EditTextLine(1, axis2Kind, StringTable.ReadString(86768), MosaicPlot.Axis(1).Label, FormKind)
 				Case Button33.Name
-					_currentActionCode = 111
+					_ghostAction = 111
 					If MosaicPlot.PD.Orientation = 0 Then axis3Kind = 10 Else axis3Kind = 12
 					AxisHelper.EditTextLine(2, axis3Kind, StringTable.ReadString(86847), MosaicPlot.Axis(2).Label, FormKind)
 				Case Button43.Name
-					_currentActionCode = 112
+					_ghostAction = 112
 					If MosaicPlot.PD.Orientation = 0 Then axis4Kind = 10 Else axis4Kind = 12
 					AxisHelper.EditTextLine(3, axis4Kind, StringTable.ReadString(86922), MosaicPlot.Axis(3).Label, FormKind)
 				Case Button58.Name
-					_currentActionCode = 113
+					_ghostAction = 113
 					ref1Kind = 13
 					AxisHelper.EditTextLine(0, ref1Kind, StringTable.ReadString(86997), MosaicPlot.Axis(0).Ref.Label, FormKind)
 				Case Button70.Name
-					_currentActionCode = 114
+					_ghostAction = 114
 					ref2Kind = 13
 					AxisHelper.EditTextLine(1, ref2Kind, StringTable.ReadString(87096), MosaicPlot.Axis(1).Ref.Label, FormKind)
 				Case Button94.Name
 					' Reference labels on axes 0 and 1 always use kind 13. On axes 2 and 3 the
 					' kind is 13 only when Orientation is 0, and 3 otherwise.
 					If MosaicPlot.PD.Orientation = 0 Then ref3Kind = 13 Else ref3Kind = 3
-					_currentActionCode = 115
+					_ghostAction = 115
 					AxisHelper.EditTextLine(2, ref3Kind, StringTable.ReadString(87195), MosaicPlot.Axis(2).Ref.Label, FormKind)
 				Case Button102.Name
-					_currentActionCode = 116
+					_ghostAction = 116
 					If MosaicPlot.PD.Orientation = 0 Then ref4Kind = 13 Else ref4Kind = 3
 					AxisHelper.EditTextLine(3, ref4Kind, StringTable.ReadString(87288), MosaicPlot.Axis(3).Ref.Label, FormKind)
 				Case Button39.Name
-					_currentActionCode = 117
+					_ghostAction = 117
 					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48201), MosaicPlot.Legend.Label, FormKind)
 				Case Button16.Name
-					_currentActionCode = 118
+					_ghostAction = 118
 					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48244), MosaicPlot.Legend.Label2, FormKind)
 				Case NcButtonSixth.Name
-					_currentActionCode = 1
+					_ghostAction = 1
 					AxisHelper.EditTextFormat(NcButtonSixth, MosaicPlot.Labs.Title1(2), StringTable.ReadString(48287), FormKind)
 				Case Button02.Name
-					_currentActionCode = 2
+					_ghostAction = 2
 					AxisHelper.EditTextFormat(Button02, MosaicPlot.Labs.Title2(2), StringTable.ReadString(48354), FormKind)
 				Case Button10.Name
-					_currentActionCode = 3
+					_ghostAction = 3
 					AxisHelper.EditTextFormat(Button10, MosaicPlot.Labs.Title1(3), StringTable.ReadString(48421), FormKind)
 				Case Button01.Name
-					_currentActionCode = 4
+					_ghostAction = 4
 					AxisHelper.EditTextFormat(Button01, MosaicPlot.Labs.Title2(3), StringTable.ReadString(48494), FormKind)
 				Case Button73.Name
-					_currentActionCode = 5
+					_ghostAction = 5
 					AxisHelper.EditTextFormat(Button73, MosaicPlot.Labs.Title1(0), StringTable.ReadString(48567), FormKind)
 				Case Button5.Name
-					_currentActionCode = 6
+					_ghostAction = 6
 					AxisHelper.EditTextFormat(Button5, MosaicPlot.Labs.Title2(0), StringTable.ReadString(48636), FormKind)
 				Case Button310.Name
-					_currentActionCode = 7
+					_ghostAction = 7
 					AxisHelper.EditTextFormat(Button310, MosaicPlot.Labs.Title1(1), StringTable.ReadString(48705), FormKind)
 				Case Button1.Name
-					_currentActionCode = 8
+					_ghostAction = 8
 					AxisHelper.EditTextFormat(Button1, MosaicPlot.Labs.Title2(1), StringTable.ReadString(48776), FormKind)
 				Case NcButtonFifth.Name
-					_currentActionCode = 9
+					_ghostAction = 9
 					AxisHelper.EditTextFormat(NcButtonFifth, MosaicPlot.Legend.Label, StringTable.ReadString(48847), FormKind)
 				Case Button23.Name
-					_currentActionCode = 34
+					_ghostAction = 34
 					AxisHelper.EditTextFormat(Button23, MosaicPlot.Legend.Label2, StringTable.ReadString(48910), FormKind)
 				Case Button60.Name
-					_currentActionCode = 10
+					_ghostAction = 10
 					AxisHelper.EditTextFormat(Button60, MosaicPlot.Axis(0).Ref.Label, StringTable.ReadString(48973), FormKind)
 				Case PrintButton.Name
-					_currentActionCode = 61
+					_ghostAction = 61
 					AxisHelper.EditTextFormat(PrintButton, MosaicPlot.DataLabel, StringTable.ReadString(52164), FormKind)
 				Case ExportButton.Name
-					_currentActionCode = 62
+					_ghostAction = 62
 					If MosaicPlot.PD.Orientation = 0 Then dataLabelKind = 12 Else dataLabelKind = 10
 					AxisHelper.EditTextLine(0, dataLabelKind, StringTable.ReadString(52229), MosaicPlot.DataLabel, FormKind)
 				Case Button72.Name
-					_currentActionCode = 11
+					_ghostAction = 11
 					AxisHelper.EditTextFormat(Button72, MosaicPlot.Axis(1).Ref.Label, StringTable.ReadString(49048), FormKind)
 				Case Button96.Name
-					_currentActionCode = 12
+					_ghostAction = 12
 					AxisHelper.EditTextFormat(Button96, MosaicPlot.Axis(2).Ref.Label, StringTable.ReadString(49125), FormKind)
 				Case Button104.Name
-					_currentActionCode = 13
+					_ghostAction = 13
 					AxisHelper.EditTextFormat(Button104, MosaicPlot.Axis(3).Ref.Label, StringTable.ReadString(49198), FormKind)
 				Case Button13.Name
-					_currentActionCode = 14
+					_ghostAction = 14
 					AxisHelper.EditTextFormat(Button13, MosaicPlot.Axis(0).Label, StringTable.ReadString(87381), FormKind)
 				Case Button49.Name
-					_currentActionCode = 15
+					_ghostAction = 15
 					AxisHelper.EditTextFormat(Button49, MosaicPlot.Axis(1).Label, StringTable.ReadString(87488), FormKind)
 				Case Button15.Name
-					_currentActionCode = 16
+					_ghostAction = 16
 					AxisHelper.EditTextFormat(Button15, MosaicPlot.Axis(2).Label, StringTable.ReadString(87595), FormKind)
 				Case Button45.Name
-					_currentActionCode = 17
+					_ghostAction = 17
 					AxisHelper.EditTextFormat(Button45, MosaicPlot.Axis(3).Label, StringTable.ReadString(87698), FormKind)
 				Case Button472.Name
-					_currentActionCode = 18
+					_ghostAction = 18
 					AxisHelper.EditTextFormat(Button472, MosaicPlot.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), FormKind)
 				Case Button522.Name
-					_currentActionCode = 19
+					_ghostAction = 19
 					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), MosaicPlot.Legend.GroupLabels(0).TxT, FormKind)
 				Case Button48.Name
-					_currentActionCode = 20
+					_ghostAction = 20
 					' Legend entries start at index 1, and index 0 is edited by its own buttons,
 					' hence SelectedIndex + 1. GroupOrder then maps the displayed position to the
 					' stored GLab index, so a reordered list still edits the group the user
@@ -171,106 +171,106 @@ Partial Public NotInheritable Class MosaicPlotFrm
 					groupTextIndex = MosaicPlot.Legend.GroupOrder(CheckedListBox2.SelectedIndex + 1)
 					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & groupTextIndex.ToString() & StringTable.ReadString(49740), MosaicPlot.Legend.GroupLabels(groupTextIndex).TxT, FormKind)
 				Case Button17.Name
-					_currentActionCode = 21
+					_ghostAction = 21
 					groupFormatIndex = MosaicPlot.Legend.GroupOrder(CheckedListBox2.SelectedIndex + 1)
 					AxisHelper.EditTextFormat(Button17, MosaicPlot.Legend.GroupLabels(groupFormatIndex).TxT, StringTable.ReadString(49713) & groupFormatIndex.ToString() & StringTable.ReadString(49767), FormKind)
 				Case Button25.Name
-					_currentActionCode = 26
+					_ghostAction = 26
 					AxisHelper.EditTextFormat(Button25, MosaicPlot.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), FormKind)
 				Case LoadButton.Name
-					_currentActionCode = 27
+					_ghostAction = 27
 					' _rowOrder does for line labels (VLab) what GroupOrder does for group labels.
 					lineFormatIndex = _rowOrder(CheckedListBox1.SelectedIndex + 1)
 					AxisHelper.EditTextFormat(LoadButton, MosaicPlot.Legend.ValueLabels2(lineFormatIndex).TxT, StringTable.ReadString(50023) & lineFormatIndex.ToString() & StringTable.ReadString(49767), FormKind)
 				Case Button12.Name
-					_currentActionCode = 28
+					_ghostAction = 28
 					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), MosaicPlot.Legend.ValueLabels2(0).TxT, FormKind)
 				Case SaveButton.Name
-					_currentActionCode = 29
+					_ghostAction = 29
 					lineTextIndex = _rowOrder(CheckedListBox1.SelectedIndex + 1)
 					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) & lineTextIndex.ToString() & StringTable.ReadString(49740), MosaicPlot.Legend.ValueLabels2(lineTextIndex).TxT, FormKind)
 				Case Button42.Name
-					_currentActionCode = 30
+					_ghostAction = 30
 					AxisHelper.EditTextFormat(Button42, MosaicPlot.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), FormKind)
 				Case AuxButton.Name
-					_currentActionCode = 31
+					_ghostAction = 31
 					' _sLabIndexMap maps the symbol list position to the SLab index in the same
 					' way.
 					symbolFormatIndex = _sLabIndexMap(CheckedListBox28.SelectedIndex + 1)
 					AxisHelper.EditTextFormat(AuxButton, MosaicPlot.Legend.SymbolLabels(symbolFormatIndex).TxT, StringTable.ReadString(50216) & symbolFormatIndex.ToString() & StringTable.ReadString(49767), FormKind)
 				Case Button3.Name
-					_currentActionCode = 32
+					_ghostAction = 32
 					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), MosaicPlot.Legend.SymbolLabels(0).TxT, FormKind)
 				Case ExtraButton.Name
-					_currentActionCode = 33
+					_ghostAction = 33
 					symbolTextIndex = _sLabIndexMap(CheckedListBox28.SelectedIndex + 1)
 					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & symbolTextIndex.ToString() & StringTable.ReadString(49740), MosaicPlot.Legend.SymbolLabels(symbolTextIndex).TxT, FormKind)
 				Case Button2.Name
-					_currentActionCode = 35
+					_ghostAction = 35
 					groupTitleFormatIndex = MosaicPlot.Legend.GroupOrder(CheckedListBox2.SelectedIndex + 1)
 					AxisHelper.EditTextFormat(Button2, MosaicPlot.Legend.GroupLabels(groupTitleFormatIndex).Title, StringTable.ReadString(50322), FormKind)
 				Case Button14.Name
-					_currentActionCode = 36
+					_ghostAction = 36
 					groupTitleIndex = MosaicPlot.Legend.GroupOrder(CheckedListBox2.SelectedIndex + 1)
 					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & groupTitleIndex.ToString() & StringTable.ReadString(50403), MosaicPlot.Legend.GroupLabels(groupTitleIndex).Title, FormKind)
 				Case DefaultsButton.Name
-					_currentActionCode = 39
+					_ghostAction = 39
 					lineTitleFormatIndex = _rowOrder(CheckedListBox1.SelectedIndex + 1)
 					AxisHelper.EditTextFormat(DefaultsButton, MosaicPlot.Legend.ValueLabels2(lineTitleFormatIndex).Title, StringTable.ReadString(50526), FormKind)
 				Case RefreshButton.Name
-					_currentActionCode = 40
+					_ghostAction = 40
 					lineTitleIndex = _rowOrder(CheckedListBox1.SelectedIndex + 1)
 					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) & lineTitleIndex.ToString() & StringTable.ReadString(50403), MosaicPlot.Legend.ValueLabels2(lineTitleIndex).Title, FormKind)
 				Case Button26.Name
-					_currentActionCode = 41
+					_ghostAction = 41
 					symbolTitleFormatIndex = _sLabIndexMap(CheckedListBox28.SelectedIndex + 1)
 					AxisHelper.EditTextFormat(DefaultsButton, MosaicPlot.Legend.SymbolLabels(symbolTitleFormatIndex).Title, StringTable.ReadString(50526), FormKind)
 				Case HintButton.Name
-					_currentActionCode = 42
+					_ghostAction = 42
 					symbolTitleIndex = _sLabIndexMap(CheckedListBox28.SelectedIndex + 1)
 					AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) & symbolTitleIndex.ToString() & StringTable.ReadString(50403), MosaicPlot.Legend.SymbolLabels(symbolTitleIndex).Title, FormKind)
 				Case Button482.Name
-					_currentActionCode = 201
+					_ghostAction = 201
 					AxisHelper.EditTickmarks(0, Button482, MosaicPlot.Axis(0).Line, MosaicPlot.Axis(0).TickMajor, StringTable.ReadString(87801), 0, FormKind)
 				Case Button34.Name
-					_currentActionCode = 202
+					_ghostAction = 202
 					AxisHelper.EditTickmarks(0, Button34, MosaicPlot.Axis(0).Line, MosaicPlot.Axis(0).TickMinor, StringTable.ReadString(87872), 0, FormKind)
 				Case Button50.Name
-					_currentActionCode = 203
+					_ghostAction = 203
 					AxisHelper.EditTickmarks(0, Button50, MosaicPlot.Axis(1).Line, MosaicPlot.Axis(1).TickMajor, StringTable.ReadString(87943), 0, FormKind)
 				Case Button362.Name
-					_currentActionCode = 204
+					_ghostAction = 204
 					AxisHelper.EditTickmarks(0, Button362, MosaicPlot.Axis(1).Line, MosaicPlot.Axis(1).TickMinor, StringTable.ReadString(88014), 0, FormKind)
 				Case Button84.Name
-					_currentActionCode = 205
+					_ghostAction = 205
 					AxisHelper.EditTickmarks(0, Button84, MosaicPlot.Axis(2).Line, MosaicPlot.Axis(2).TickMajor, StringTable.ReadString(88085), 1, FormKind)
 				Case Button82.Name
-					_currentActionCode = 207
+					_ghostAction = 207
 					AxisHelper.EditTickmarks(0, Button82, MosaicPlot.Axis(3).Line, MosaicPlot.Axis(3).TickMajor, StringTable.ReadString(88140), 1, FormKind)
 				Case Button56.Name
-					_currentActionCode = 209
+					_ghostAction = 209
 					AxisHelper.EditNumberFormat(StringTable.ReadString(88195), MosaicPlot.Axis(0).Ref.Format, FormKind)
 				Case Button68.Name
-					_currentActionCode = 210
+					_ghostAction = 210
 					AxisHelper.EditNumberFormat(StringTable.ReadString(88240), MosaicPlot.Axis(1).Ref.Format, FormKind)
 				Case RunButton.Name
-					_currentActionCode = 211
+					_ghostAction = 211
 					AxisHelper.EditNumberFormat(StringTable.ReadString(88285), MosaicPlot.DataLabelFormat, FormKind)
 				' Both buttons open the same range dialog for axes 0 and 1 under one action code.
 				Case Button52.Name, Button382.Name
-					_currentActionCode = 218
+					_ghostAction = 218
 					AxisHelper.EditAxisGrids(MosaicPlot.Axis(0), MosaicPlot.Axis(1), _plotStage, _columnIndex, StringTable.ReadString(88320), FormKind, False)
 				Case Button4.Name
-					_currentActionCode = 219
+					_ghostAction = 219
 					PlotFormFactory.ShowAxisExtendDialog(MosaicPlot.Meta, StringTable.ReadString(51528), FormKind)
 				Case Button32.Name
-					_currentActionCode = 220
+					_ghostAction = 220
 					PlotFormFactory.ShowAxisExtendDialog(MosaicPlot.Meta, StringTable.ReadString(51528), FormKind)
 				Case Button24.Name
-					_currentActionCode = 321
+					_ghostAction = 321
 					AxisHelper.EditTextFormat(Button24, MosaicPlot.Labs.Comments(CheckedListBox5.SelectedIndex + 1), StringTable.ReadString(51897), FormKind)
 				Case ResetButton2.Name
-					_currentActionCode = 561
+					_ghostAction = 561
 					' The dialog caption names bars or dots to match the current BarOrDot mode;
 					' the settings edited are the same either way.
 					If MosaicPlot.BarS.BarOrDot = Enums._BarOrDot.Bar Then
@@ -280,19 +280,19 @@ Partial Public NotInheritable Class MosaicPlotFrm
 					End If
 					AxisHelper.ShowLineFormDialog(StringTable.ReadString(88397), MosaicPlot.BarS.ConnectBetweenMeans.Line, MosaicPlot.BarS.ConnectBetweenMeans.LineAddEnds, True, barFillName, Enums._SourceType.Fills, MosaicPlot.BarS.FillGroups, FormKind, False, 0)
 				Case HelpButton2.Name
-					_currentActionCode = 562
+					_ghostAction = 562
 					AxisHelper.ShowLineFormDialog(StringTable.ReadString(88460), MosaicPlot.BarS.ConnectWithinMeans.Line, MosaicPlot.BarS.ConnectWithinMeans.LineAddEnds, False, StringTable.ReadString(78172), Enums._SourceType.Fills, MosaicPlot.BarS.FillGroups, FormKind, False, 0)
 				Case CloseButton2.Name
-					_currentActionCode = 557
+					_ghostAction = 557
 					AxisHelper.ShowLineFormDialog(StringTable.ReadString(78149), MosaicPlot.BarS.Border.Line, MosaicPlot.BarS.Border.LineAddEnds, FormKind)
 				Case PlotButton.Name
-					_currentActionCode = 558
+					_ghostAction = 558
 					AxisHelper.ShowLineFormDialog(StringTable.ReadString(88521), MosaicPlot.BarS.Line.Line, MosaicPlot.BarS.Line.LineAddEnds, True, StringTable.ReadString(88554), Enums._SourceType.Fills, MosaicPlot.BarS.FillGroups, FormKind, False, 0)
 				Case ResetButton.Name
-					_currentActionCode = 559
+					_ghostAction = 559
 					AxisHelper.ShowSymbolFormatDialog(StringTable.ReadString(9382), MosaicPlot.BarS.SymGroups, FormKind)
 				Case SaveButton2.Name
-					_currentActionCode = 560
+					_ghostAction = 560
 					AxisHelper.ShowFillDialog3(StringTable.ReadString(78172), MosaicPlot.BarS.FillGroups, FormKind)
 				Case Button132.Name
 					' Adds a reference line. Its endpoints span the axis 2 reference range in X

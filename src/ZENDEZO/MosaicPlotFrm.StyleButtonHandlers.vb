@@ -20,35 +20,35 @@ Partial Public NotInheritable Class MosaicPlotFrm
          Case SplitButton30.Name
             ' The action code is set before the dialog opens, so it names the element being edited
             ' even if the dialog is cancelled.
-            _currentActionCode = 301
+            _ghostAction = 301
             lineButton = SplitButton30
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55254), lineButton, MosaicPlot.Axis(0).Line, MosaicPlot.Axis(0).LineAddEnds, FormKind)
             SplitButton30 = CType(lineButton, RenlevoControls.SplitButton)
          Case SplitButton51.Name
-            _currentActionCode = 302
+            _ghostAction = 302
             lineButton = SplitButton51
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55297), lineButton, MosaicPlot.Axis(1).Line, MosaicPlot.Axis(1).LineAddEnds, FormKind)
             SplitButton51 = CType(lineButton, RenlevoControls.SplitButton)
          Case SplitButton52.Name
-            _currentActionCode = 303
+            _ghostAction = 303
             lineButton = SplitButton52
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55342), lineButton, MosaicPlot.Axis(2).Line, MosaicPlot.Axis(2).LineAddEnds, FormKind)
             SplitButton52 = CType(lineButton, RenlevoControls.SplitButton)
          Case SplitButton31.Name
-            _currentActionCode = 304
+            _ghostAction = 304
             lineButton = SplitButton31
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55383), lineButton, MosaicPlot.Axis(3).Line, MosaicPlot.Axis(3).LineAddEnds, FormKind)
             SplitButton31 = CType(lineButton, RenlevoControls.SplitButton)
 
 
          Case GetSplitButton().Name
-            _currentActionCode = 573
+            _ghostAction = 573
             lineButton = GetSplitButton()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88694), lineButton, MosaicPlot.BarS.ConnectBetweenMeans.Line, MosaicPlot.BarS.ConnectBetweenMeans.LineAddEnds, FormKind)
             SplitButton = CType(lineButton, RenlevoControls.SplitButton)
 
          Case SplitButton6.Name
-            _currentActionCode = 305
+            _ghostAction = 305
             lineButton = SplitButton6
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88771), lineButton, MosaicPlot.Axis(0).GridMajor.Line, MosaicPlot.Axis(0).GridMajor.LineAddEnds, FormKind)
             SplitButton6 = CType(lineButton, RenlevoControls.SplitButton)
@@ -57,14 +57,14 @@ Partial Public NotInheritable Class MosaicPlotFrm
             MosaicPlot.Axis(1).GridMajor.Line = CType(MosaicPlot.Axis(0).GridMajor.Line.Clone, LegendStructures.LineGroupsStructure)
 
          Case SplitButton5.Name
-            _currentActionCode = 306
+            _ghostAction = 306
             lineButton = SplitButton5
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88852), lineButton, MosaicPlot.Axis(0).GridMinor.Line, MosaicPlot.Axis(0).GridMinor.LineAddEnds, FormKind)
             SplitButton5 = CType(lineButton, RenlevoControls.SplitButton)
             MosaicPlot.Axis(1).GridMinor.Line = CType(MosaicPlot.Axis(0).GridMinor.Line.Clone, LegendStructures.LineGroupsStructure)
 
          Case SplitButton2.Name
-            _currentActionCode = 307
+            _ghostAction = 307
             lineButton = SplitButton2
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88933), lineButton, MosaicPlot.Axis(3).GridMajor.Line, MosaicPlot.Axis(3).GridMajor.LineAddEnds, FormKind)
             SplitButton2 = CType(lineButton, RenlevoControls.SplitButton)
@@ -73,7 +73,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
             MosaicPlot.Axis(2).GridMajor.Line = CType(MosaicPlot.Axis(3).GridMajor.Line.Clone, LegendStructures.LineGroupsStructure)
 
          Case SplitButton13.Name
-            _currentActionCode = 308
+            _ghostAction = 308
             lineButton = SplitButton13
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88990), lineButton, MosaicPlot.Axis(3).GridMinor.Line, MosaicPlot.Axis(3).GridMinor.LineAddEnds, FormKind)
             SplitButton1 = CType(lineButton, RenlevoControls.SplitButton)
@@ -81,44 +81,44 @@ Partial Public NotInheritable Class MosaicPlotFrm
 
 
          Case ColourSplitButton.Name
-            _currentActionCode = 333
+            _ghostAction = 333
             lineButton = ColourSplitButton
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89075), lineButton, MosaicPlot.BarExtendLine.Line, MosaicPlot.BarExtendLine.LineAddEnds, FormKind)
             ColourSplitButton = CType(lineButton, RenlevoControls.SplitButton)
 
          Case SplitButton8.Name
-            _currentActionCode = 309
+            _ghostAction = 309
             lineButton = SplitButton8
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89132), lineButton, MosaicPlot.GridLine1(1).Line, MosaicPlot.GridLine1(1).LineAddEnds, FormKind)
             SplitButton8 = CType(lineButton, RenlevoControls.SplitButton)
 
          Case SplitButton7.Name
-            _currentActionCode = 310
+            _ghostAction = 310
             lineButton = SplitButton7
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89211), lineButton, MosaicPlot.GridLine2(1).Line, MosaicPlot.GridLine2(1).LineAddEnds, FormKind)
             SplitButton7 = CType(lineButton, RenlevoControls.SplitButton)
 
          Case SplitButton4.Name
-            _currentActionCode = 311
+            _ghostAction = 311
             lineButton = SplitButton4
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89132), lineButton, MosaicPlot.GridLine1(0).Line, MosaicPlot.GridLine1(0).LineAddEnds, FormKind)
             SplitButton4 = CType(lineButton, RenlevoControls.SplitButton)
 
          Case SplitButton3.Name
-            _currentActionCode = 312
+            _ghostAction = 312
             lineButton = SplitButton3
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89290), lineButton, MosaicPlot.GridLine2(0).Line, MosaicPlot.GridLine2(0).LineAddEnds, FormKind)
             SplitButton3 = CType(lineButton, RenlevoControls.SplitButton)
 
 
          Case SplitButton9.Name
-            _currentActionCode = 329
+            _ghostAction = 329
             lineButton = SplitButton9
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55907), lineButton, MosaicPlot.PD.BackgroundFrame, MosaicPlot.PD.BackgroundFrameAddEnds, FormKind)
             SplitButton9 = CType(lineButton, RenlevoControls.SplitButton)
 
          Case SplitButton1.Name
-            _currentActionCode = 319
+            _ghostAction = 319
             lineButton = SplitButton1
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55964), lineButton, MosaicPlot.Legend.Frame, MosaicPlot.Legend.FrameAddEnds, FormKind)
             SplitButton13 = CType(lineButton, RenlevoControls.SplitButton)
@@ -127,7 +127,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
             ' The list is zero-based and MosaicPlot.Line is used one-based: the third entry, index
             ' 2, edits Line(3). With nothing selected, SelectedIndex is -1 and this gives 0.
             vIndex = GetCheckedListBox3().SelectedIndex + 1
-            _currentActionCode = 320
+            _ghostAction = 320
             lineButton = GetSplitButton12()
             ' The caption puts the group number between two text pieces, so group 3 shows its
             ' number in the dialog title.
@@ -183,17 +183,17 @@ Partial Public NotInheritable Class MosaicPlotFrm
       Dim fillButton As Button
       Select Case BB.Name
          Case GetSplitButton10().Name
-            _currentActionCode = 44
+            _ghostAction = 44
             fillButton = GetSplitButton10()
             PlotRenderer3.EditFill(fillButton, MosaicPlot.PD.BackgroundFill, FormKind)
             SplitButton10 = CType(fillButton, RenlevoControls.SplitButton)
          Case GetSplitButton11().Name
-            _currentActionCode = 45
+            _ghostAction = 45
             fillButton = GetSplitButton11()
             PlotRenderer3.EditFill(fillButton, MosaicPlot.PD.InteriorFill, FormKind)
             SplitButton11 = CType(fillButton, RenlevoControls.SplitButton)
          Case GetSplitButton22().Name
-            _currentActionCode = 43
+            _ghostAction = 43
             fillButton = GetSplitButton22()
             PlotRenderer3.EditFill(fillButton, MosaicPlot.Legend.Fill, FormKind)
             SplitButton22 = CType(fillButton, RenlevoControls.SplitButton)
@@ -237,7 +237,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
       Select Case BB.Name
          Case GetSplitButton43().Name
             vIndex = GetCheckedListBox4().SelectedIndex + 1
-            _currentActionCode = 46
+            _ghostAction = 46
             ' The group number is kept with the action code so later code knows which group was
             ' edited.
             _dataRows = vIndex
@@ -252,7 +252,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
             Else
                vLabel = StringTable.ReadString(89408) & vIndex2.ToString
             End If
-            _currentActionCode = 47
+            _ghostAction = 47
             _dataRows = vIndex2
       End Select
       RequestPlot()

@@ -764,7 +764,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
     ''' Changing a name or a type here reaches code outside this form.
     ''' </summary>
     Friend TitleText As String
-    Private _currentActionCode As Integer
+    Private _ghostAction As Integer
     Friend FormKind As Enums._FormType
     Friend ColumnCount As Integer
     Friend XAxisParms As Reporting.LegendStructures.AxisParmsType

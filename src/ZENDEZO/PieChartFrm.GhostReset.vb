@@ -11,7 +11,7 @@ Partial Public NotInheritable Class PieChartFrm
 #Region "All 12 Buttons"
 
     ''' <summary>
-    ''' Restores the chart element picked by _currentCode to a fresh copy of its stored default,
+    ''' Restores the chart element picked by _ghostAction to a fresh copy of its stored default,
     ''' then redraws. A code with no matching case changes nothing but still triggers the redraw.
     ''' </summary>
     Public Sub GhostReset()
@@ -19,7 +19,7 @@ Partial Public NotInheritable Class PieChartFrm
         ' Several codes share a target. For example, 5 and 105 both reset Title1(0), 14 and 109
         ' both reset Axis(0).Label, and 9 and 117 both reset Legend.Label. Keep paired codes
         ' aligned when remapping either one.
-        Select Case _currentCode
+        Select Case _ghostAction
 
             Case 1
                 ' Each default is cloned instead of assigned, so later edits to the chart element

@@ -27,213 +27,213 @@ Namespace ZENDEZO
                 Dim ctrlName As String = CType(sender, Button).Name
                 Select Case ctrlName
                     Case ResetButton().Name
-                        ' Each editor branch records a code for the clicked button in _currentCode
+                        ' Each editor branch records a code for the clicked button in _ghostAction
                         ' before opening its dialog. The add, remove and reorder buttons leave the
                         ' previous code in place.
-                        _currentCode = 801
+                        _ghostAction = 801
                         AxisHelper.ShowFillDialog(StringTable.ReadString(313676), _pieChart.SliceFill, False, "", Enums._SourceType.Fills, _pieChart.SliceFill, _dialogMode, False)
                     Case SaveButton().Name
-                        _currentCode = 802
+                        _ghostAction = 802
                         Dim Title As String = StringTable.ReadString(313727)
                         Dim Msg As String = ""
                         AxisHelper.ShowLineFormDialog(StringTable.ReadString(313727), _pieChart.SliceBorder.Line, _pieChart.SliceBorder.LineAddEnds, False, "", Enums._SourceType.Fills, _pieChart.SliceFill, _dialogMode, False, 0)
                     Case BackButton().Name
-                        _currentCode = 803
+                        _ghostAction = 803
                         Dim Title As String = StringTable.ReadString(313782)
                         Dim Msg As String = ""
                         PlotRenderer3.EditValueGroups(Title, Msg, _pieChart.SliceOffset, _dialogMode, 1)
                     Case NextButton().Name
-                        _currentCode = 804
+                        _ghostAction = 804
                         Dim Title As String = StringTable.ReadString(313837)
                         Dim Msg As String = ""
                         PlotRenderer3.EditValueGroups(Title, Msg, _pieChart.SliceSize, _dialogMode, 2)
                     Case Button042.Name
-                        _currentCode = 101
+                        _ghostAction = 101
                         AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47473), _pieChart.Labs.Title1(2), _dialogMode)
                     Case Button06.Name
-                        _currentCode = 102
+                        _ghostAction = 102
                         AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47510), _pieChart.Labs.Title2(2), _dialogMode)
                     Case Button052.Name
-                        _currentCode = 103
+                        _ghostAction = 103
                         AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47547), _pieChart.Labs.Title1(3), _dialogMode)
                     Case Button03.Name
-                        _currentCode = 104
+                        _ghostAction = 104
                         AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47590), _pieChart.Labs.Title2(3), _dialogMode)
                     Case Button143.Name
-                        _currentCode = 105
+                        _ghostAction = 105
                         AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47633), _pieChart.Labs.Title1(0), _dialogMode)
                     Case Button123.Name
-                        _currentCode = 106
+                        _ghostAction = 106
                         AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47672), _pieChart.Labs.Title2(0), _dialogMode)
                     Case Button103.Name
-                        _currentCode = 107
+                        _ghostAction = 107
                         AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47711), _pieChart.Labs.Title1(1), _dialogMode)
                     Case Button8.Name
-                        _currentCode = 108
+                        _ghostAction = 108
                         AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47752), _pieChart.Labs.Title2(1), _dialogMode)
                     Case Button02.Name
-                        _currentCode = 109
+                        _ghostAction = 109
                         AxisHelper.EditTextLine(0, 2, StringTable.ReadString(47793), _pieChart.Axis(0).Label, _dialogMode)
                     Case Button122.Name
-                        _currentCode = 110
+                        _ghostAction = 110
                         AxisHelper.EditTextLine(1, 2, StringTable.ReadString(47838), _pieChart.Axis(1).Label, _dialogMode)
                     Case Button012.Name
-                        _currentCode = 111
+                        _ghostAction = 111
                         AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47885), _pieChart.Axis(2).Label, _dialogMode)
                     Case Button102.Name
-                        _currentCode = 112
+                        _ghostAction = 112
                         AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47928), _pieChart.Axis(3).Label, _dialogMode)
                     Case Button07.Name
-                        _currentCode = 113
+                        _ghostAction = 113
                         AxisHelper.EditTextLine(0, 13, StringTable.ReadString(47977), _pieChart.Axis(0).Ref.Label, _dialogMode)
                     Case Button14.Name
-                        _currentCode = 114
+                        _ghostAction = 114
                         AxisHelper.EditTextLine(1, 13, StringTable.ReadString(48032), _pieChart.Axis(1).Ref.Label, _dialogMode)
                     Case Button22.Name
-                        _currentCode = 115
+                        _ghostAction = 115
                         AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48089), _pieChart.Axis(2).Ref.Label, _dialogMode)
                     Case Button083.Name
-                        _currentCode = 116
+                        _ghostAction = 116
                         AxisHelper.EditTextLine(3, 3, StringTable.ReadString(48142), _pieChart.Axis(3).Ref.Label, _dialogMode)
                     Case Button09.Name
-                        _currentCode = 117
+                        _ghostAction = 117
                         AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48201), _pieChart.Legend.Label, _dialogMode)
                     Case Button1.Name
-                        _currentCode = 118
+                        _ghostAction = 118
                         AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48244), _pieChart.Legend.Label2, _dialogMode)
                     ' Get, edit, set pattern: the button is fetched through its getter, passed to
                     ' the editor, then written back through a setter. DirectCast throws if the
                     ' stored control is not a ButtonNC.
                     Case Button032.Name
-                        _currentCode = 1
+                        _ghostAction = 1
                         Btn = Button032
                         AxisHelper.EditTextFormat(Btn, _pieChart.Labs.Title1(2), StringTable.ReadString(48287), _dialogMode)
                         Button032 = DirectCast(Btn, ButtonNC)
                     Case Button05.Name
-                        _currentCode = 2
+                        _ghostAction = 2
                         Btn = Button05
                         AxisHelper.EditTextFormat(Btn, _pieChart.Labs.Title2(2), StringTable.ReadString(48354), _dialogMode)
                         Button052 = DirectCast(Btn, ButtonNC)
                     Case Button062.Name
-                        _currentCode = 3
+                        _ghostAction = 3
                         Btn = Button062
                         AxisHelper.EditTextFormat(Btn, _pieChart.Labs.Title1(3), StringTable.ReadString(48421), _dialogMode)
                         Button062 = DirectCast(Btn, ButtonNC)
                     Case Button04.Name
-                        _currentCode = 4
+                        _ghostAction = 4
                         Btn = Button04
                         AxisHelper.EditTextFormat(Btn, _pieChart.Labs.Title2(3), StringTable.ReadString(48494), _dialogMode)
                         Button042 = DirectCast(Btn, ButtonNC)
                     Case Button152.Name
-                        _currentCode = 5
+                        _ghostAction = 5
                         Btn = Button152
                         AxisHelper.EditTextFormat(Btn, _pieChart.Labs.Title1(0), StringTable.ReadString(48567), _dialogMode)
                         Button152 = DirectCast(Btn, ButtonNC)
                     Case Button133.Name
-                        _currentCode = 6
+                        _ghostAction = 6
                         Btn = Button133
                         AxisHelper.EditTextFormat(Btn, _pieChart.Labs.Title2(0), StringTable.ReadString(48636), _dialogMode)
                         Button132 = DirectCast(Btn, ButtonNC)
                     Case Button11.Name
-                        _currentCode = 7
+                        _ghostAction = 7
                         Btn = Button11
                         AxisHelper.EditTextFormat(Btn, _pieChart.Labs.Title1(1), StringTable.ReadString(48705), _dialogMode)
                         Button113 = DirectCast(Btn, ButtonNC)
                     Case Button9.Name
-                        _currentCode = 8
+                        _ghostAction = 8
                         Btn = Button9
                         AxisHelper.EditTextFormat(Btn, _pieChart.Labs.Title2(1), StringTable.ReadString(48776), _dialogMode)
                         Button9 = DirectCast(Btn, ButtonNC)
                     Case Button022.Name
-                        _currentCode = 9
+                        _ghostAction = 9
                         Btn = Button022
                         AxisHelper.EditTextFormat(Btn, _pieChart.Legend.Label, StringTable.ReadString(48847), _dialogMode)
                         Button022 = DirectCast(Btn, ButtonNC)
                     Case Button2.Name
-                        _currentCode = 34
+                        _ghostAction = 34
                         Btn = Button2
                         AxisHelper.EditTextFormat(Btn, _pieChart.Legend.Label2, StringTable.ReadString(48910), _dialogMode)
                         Button2 = DirectCast(Btn, ButtonNC)
                     Case Button13.Name
-                        _currentCode = 10
+                        _ghostAction = 10
                         Btn = Button13
                         AxisHelper.EditTextFormat(Btn, _pieChart.Axis(0).Ref.Label, StringTable.ReadString(48973), _dialogMode)
                         Button133 = DirectCast(Btn, ButtonNC)
                     Case Button15.Name
-                        _currentCode = 11
+                        _ghostAction = 11
                         Btn = Button15
                         AxisHelper.EditTextFormat(Btn, _pieChart.Axis(1).Ref.Label, StringTable.ReadString(49048), _dialogMode)
                         Button1 = DirectCast(Btn, ButtonNC)
                     Case Button3.Name
-                        _currentCode = 12
+                        _ghostAction = 12
                         Btn = Button3
                         AxisHelper.EditTextFormat(Btn, _pieChart.Axis(2).Ref.Label, StringTable.ReadString(49125), _dialogMode)
                         Button3 = DirectCast(Btn, ButtonNC)
                     Case Button142.Name
-                        _currentCode = 13
+                        _ghostAction = 13
                         Btn = Button142
                         AxisHelper.EditTextFormat(Btn, _pieChart.Axis(3).Ref.Label, StringTable.ReadString(49198), _dialogMode)
                         Button143 = DirectCast(Btn, ButtonNC)
                     Case Button072.Name
-                        _currentCode = 14
+                        _ghostAction = 14
                         Btn = Button072
                         AxisHelper.EditTextFormat(Btn, _pieChart.Axis(0).Label, StringTable.ReadString(49277), _dialogMode)
                         Button07 = DirectCast(Btn, ButtonNC)
                     Case Button132.Name
-                        _currentCode = 15
+                        _ghostAction = 15
                         Btn = Button132
                         AxisHelper.EditTextFormat(Btn, _pieChart.Axis(1).Label, StringTable.ReadString(49352), _dialogMode)
                         Button13 = DirectCast(Btn, ButtonNC)
                     Case Button08.Name
-                        _currentCode = 16
+                        _ghostAction = 16
                         Btn = Button08
                         AxisHelper.EditTextFormat(Btn, _pieChart.Axis(2).Label, StringTable.ReadString(49429), _dialogMode)
                         Button082 = DirectCast(Btn, ButtonNC)
                     Case Button112.Name
-                        _currentCode = 17
+                        _ghostAction = 17
                         Btn = Button112
                         AxisHelper.EditTextFormat(Btn, _pieChart.Axis(3).Label, StringTable.ReadString(49502), _dialogMode)
                         Button11 = DirectCast(Btn, ButtonNC)
                     ' ButtonFive is a field and is edited in place, so it has no setter
                     ' write-back.
                     Case ButtonFive.Name
-                        _currentCode = 18
+                        _ghostAction = 18
                         AxisHelper.EditTextFormat(ButtonFive, _pieChart.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), _dialogMode)
                     ' Index 0 of each pie label list (outside labels, values, percents) holds the
                     ' entry edited by these three buttons.
                     Case ButtonSlot52.Name
-                        _currentCode = 818
+                        _ghostAction = 818
                         Btn = ButtonSlot52
                         AxisHelper.EditPieLabel(Btn, _pieChart.LegendLabelsOut.GLab(0).TxT, StringTable.ReadString(313888), _dialogMode)
                         ButtonSlot52 = DirectCast(Btn, ButtonNC)
                     Case Button48.Name
-                        _currentCode = 819
+                        _ghostAction = 819
                         Btn = Button48
                         AxisHelper.EditPieLabel(Btn, _pieChart.LegendLabelsValues.GLab(0).TxT, StringTable.ReadString(313955), _dialogMode)
                         Button49 = DirectCast(Btn, ButtonNC)
                     Case Button72.Name
-                        _currentCode = 820
+                        _ghostAction = 820
                         Btn = Button72
                         AxisHelper.EditPieLabel(Btn, _pieChart.LegendLabelsPercents.GLab(0).TxT, StringTable.ReadString(298149), _dialogMode)
                         Button73 = DirectCast(Btn, ButtonNC)
                     Case ButtonSeven.Name
-                        _currentCode = 19
+                        _ghostAction = 19
                         AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), _pieChart.Legend.GroupLabels(0).TxT, _dialogMode)
                     Case ButtonSix.Name
-                        _currentCode = 20
+                        _ghostAction = 20
                         ' List rows are 0-based and the order arrays 1-based, hence the +1. With
                         ' no selection SelectedIndex is -1, which gives 0. GroupOrder maps a row
                         ' to a group number; for example, the third row gives GroupOrder(3).
                         Dim GroupPos As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
                         AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupPos.ToString() & StringTable.ReadString(49740), _pieChart.Legend.GroupLabels(GroupPos).TxT, _dialogMode)
                     Case ButtonMain.Name
-                        _currentCode = 21
+                        _ghostAction = 21
                         Dim GroupPos As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
                         Btn = ButtonMain
                         AxisHelper.EditTextFormat(Btn, _pieChart.Legend.GroupLabels(GroupPos).TxT, StringTable.ReadString(49713) & GroupPos.ToString() & StringTable.ReadString(49767), _dialogMode)
                         ButtonMain = DirectCast(Btn, ButtonNC)
                     Case GetButton6().Name
-                        _currentCode = 821
+                        _ghostAction = 821
                         ' The label list mixes three label kinds. ResolveLegendLabel turns the
                         ' 1-based row into a kind and a position within that kind. A kind outside
                         ' the three below opens no editor, but the chart still redraws.
@@ -255,52 +255,52 @@ Namespace ZENDEZO
                             Case Else
                         End Select
                     Case ButtonNC32.Name
-                        _currentCode = 35
+                        _ghostAction = 35
                         Dim GroupPos As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
                         Btn = ButtonNC32
                         AxisHelper.EditTextFormat(Btn, _pieChart.Legend.GroupLabels(GroupPos).Title, StringTable.ReadString(50322), _dialogMode)
                         ButtonNC33 = DirectCast(Btn, ButtonNC)
                     Case ButtonNC30.Name
-                        _currentCode = 36
+                        _ghostAction = 36
                         Dim GroupPos As Integer = _pieChart.Legend.GroupOrder(GetCheckedListBox12().SelectedIndex + 1)
                         AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) & GroupPos.ToString() & StringTable.ReadString(50403), _pieChart.Legend.GroupLabels(GroupPos).Title, _dialogMode)
                     Case Button113.Name
-                        _currentCode = 201
+                        _ghostAction = 201
                         Btn = Button113
                         AxisHelper.EditTickmarks(0, Btn, _pieChart.Axis(0).Line, _pieChart.Axis(0).TickMajor, StringTable.ReadString(50646), 0, _dialogMode)
                         Button112 = DirectCast(Btn, ButtonNC)
                     Case Button12.Name
-                        _currentCode = 202
+                        _ghostAction = 202
                         Btn = Button12
                         AxisHelper.EditTickmarks(0, Btn, _pieChart.Axis(0).Line, _pieChart.Axis(0).TickMinor, StringTable.ReadString(50695), 0, _dialogMode)
                         Button122 = DirectCast(Btn, ButtonNC)
                     Case Button5.Name
-                        _currentCode = 203
+                        _ghostAction = 203
                         Btn = Button5
                         AxisHelper.EditTickmarks(0, Btn, _pieChart.Axis(1).Line, _pieChart.Axis(1).TickMajor, StringTable.ReadString(50744), 0, _dialogMode)
                         Button5 = DirectCast(Btn, ButtonNC)
                     Case Button4.Name
-                        _currentCode = 204
+                        _ghostAction = 204
                         Btn = Button4
                         AxisHelper.EditTickmarks(0, Btn, _pieChart.Axis(1).Line, _pieChart.Axis(1).TickMinor, StringTable.ReadString(50795), 0, _dialogMode)
                         Button4 = DirectCast(Btn, ButtonNC)
                     Case Button10.Name
-                        _currentCode = 205
+                        _ghostAction = 205
                         Btn = Button10
                         AxisHelper.EditTickmarks(0, Btn, _pieChart.Axis(2).Line, _pieChart.Axis(2).TickMajor, StringTable.ReadString(50846), 1, _dialogMode)
                         Button10 = DirectCast(Btn, ButtonNC)
                     Case Button093.Name
-                        _currentCode = 206
+                        _ghostAction = 206
                         Btn = Button093
                         AxisHelper.EditTickmarks(0, Btn, _pieChart.Axis(2).Line, _pieChart.Axis(2).TickMinor, StringTable.ReadString(50893), 1, _dialogMode)
                         Button09 = DirectCast(Btn, ButtonNC)
                     Case Button7.Name
-                        _currentCode = 207
+                        _ghostAction = 207
                         Btn = Button7
                         AxisHelper.EditTickmarks(0, Btn, _pieChart.Axis(3).Line, _pieChart.Axis(3).TickMajor, StringTable.ReadString(50940), 1, _dialogMode)
                         Button7 = DirectCast(Btn, ButtonNC)
                     Case Button62.Name
-                        _currentCode = 208
+                        _ghostAction = 208
                         Btn = Button62
                         AxisHelper.EditTickmarks(0, Btn, _pieChart.Axis(3).Line, _pieChart.Axis(3).TickMinor, StringTable.ReadString(50993), 1, _dialogMode)
                         Button6 = DirectCast(Btn, ButtonNC)
@@ -308,28 +308,28 @@ Namespace ZENDEZO
                     ' does the same for axes 0 and 1.
                     Case ButtonNC82.Name, Button01.Name
                         'Horizontal and Vertical Axis Value Position
-                        _currentCode = 217
+                        _ghostAction = 217
                         AxisHelper.EditAxisGrids(_pieChart.Axis(2), _pieChart.Axis(3), _majorAxis23Flag, _minorAxis23Flag, StringTable.ReadString(51398), _dialogMode, False)
                     Case ButtonNC84.Name, Button02.Name
-                        _currentCode = 218
+                        _ghostAction = 218
                         AxisHelper.EditAxisGrids(_pieChart.Axis(0), _pieChart.Axis(1), _majorAxis01Flag, _minorAxis01Flag, StringTable.ReadString(51463), _dialogMode, False)
                     ' Both buttons open the same extend dialog on _pieChart.Meta; only the
                     ' recorded code differs.
                     Case ButtonNC90.Name
-                        _currentCode = 219
+                        _ghostAction = 219
                         PlotFormFactory.ShowAxisExtendDialog(_pieChart.Meta, StringTable.ReadString(51528), _dialogMode)
                     Case ButtonNC88.Name
-                        _currentCode = 220
+                        _ghostAction = 220
                         PlotFormFactory.ShowAxisExtendDialog(_pieChart.Meta, StringTable.ReadString(51528), _dialogMode)
                     Case ButtonThree.Name
-                        _currentCode = 321
+                        _ghostAction = 321
                         ' The comment edited is the one at the selected row + 1.
                         AxisHelper.EditTextFormat(ButtonThree, _pieChart.Labs.Comments(GetCheckedListBox20().SelectedIndex + 1), StringTable.ReadString(51897), _dialogMode)
                     Case BtnValueFormat.Name
-                        _currentCode = 322
+                        _ghostAction = 322
                         AxisHelper.EditNumberFormat(StringTable.ReadString(314153), _pieChart.LegendLabelsValues.LabelFormat, _dialogMode)
                     Case BtnPercentFormat.Name
-                        _currentCode = 323
+                        _ghostAction = 323
                         AxisHelper.EditNumberFormat(StringTable.ReadString(314190), _pieChart.LegendLabelsPercents.LabelFormat, _dialogMode)
                     Case ButtonOne.Name
                         ' Line arrays use index 1..NumLines, so resizing to NumLines adds exactly
@@ -495,12 +495,12 @@ Namespace ZENDEZO
                     Case Button12.Name
                         PlotRenderer3.ShiftSelectedItems(3, _pieChart.NumOrder, _pieChart.Order, ListBox02, Redraw)
                     Case ButtonFirst.Name
-                        ' Only raises the flag; no dialog opens and _currentCode keeps its last
+                        ' Only raises the flag; no dialog opens and _ghostAction keeps its last
                         ' value, but the chart still redraws.
                         _exYRangeChanged = 1
                     Case Else
                         ' An unrecognised sender clears the code but still triggers a redraw.
-                        _currentCode = 0
+                        _ghostAction = 0
                 End Select
                 If Redraw Then StartBackgroundRender()
             End If

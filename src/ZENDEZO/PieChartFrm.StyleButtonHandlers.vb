@@ -24,27 +24,27 @@ Partial Public NotInheritable Class PieChartFrm
 
         Select Case CType(sender, SplitButton).Name
             Case SplitButton01.Name
-                _currentCode = 301
+                _ghostAction = 301
                 A = StringTable.ReadString(55254)
                 AxisHelper.ShowLineStyleDialog(A, SplitButton01, _pieChart.Axis(0).Line, _pieChart.Axis(0).LineAddEnds, _dialogMode)
 
             Case SplitButton11.Name
-                _currentCode = 302
+                _ghostAction = 302
                 A = StringTable.ReadString(55297)
                 AxisHelper.ShowLineStyleDialog(A, SplitButton11, _pieChart.Axis(1).Line, _pieChart.Axis(1).LineAddEnds, _dialogMode)
 
             Case SplitButton12.Name
-                _currentCode = 303
+                _ghostAction = 303
                 A = StringTable.ReadString(55342)
                 AxisHelper.ShowLineStyleDialog(A, SplitButton12, _pieChart.Axis(2).Line, _pieChart.Axis(2).LineAddEnds, _dialogMode)
 
             Case SplitButton02.Name
-                _currentCode = 304
+                _ghostAction = 304
                 A = StringTable.ReadString(55383)
                 AxisHelper.ShowLineStyleDialog(A, SplitButton02, _pieChart.Axis(3).Line, _pieChart.Axis(3).LineAddEnds, _dialogMode)
 
             Case SplitButton06.Name
-                _currentCode = 305
+                _ghostAction = 305
                 A = StringTable.ReadString(55430)
                 AxisHelper.ShowLineStyleDialog(A, SplitButton06, _pieChart.Axis(0).GridMajor.Line, _pieChart.Axis(0).GridMajor.LineAddEnds, _dialogMode)
                 ' The copy is taken after the editor call returns, so Axis(1) gets the edited
@@ -52,24 +52,24 @@ Partial Public NotInheritable Class PieChartFrm
                 _pieChart.Axis(1).GridMajor.Line = CType(_pieChart.Axis(0).GridMajor.Line.Clone, LegendStructures.LineGroupsStructure)
 
             Case SplitButton05.Name
-                _currentCode = 306
+                _ghostAction = 306
                 A = StringTable.ReadString(55499)
                 AxisHelper.ShowLineStyleDialog(A, SplitButton05, _pieChart.Axis(0).GridMinor.Line, _pieChart.Axis(0).GridMinor.LineAddEnds, _dialogMode)
                 ' Axis(0) and Axis(1) minor grid lines are kept in step the same way.
                 _pieChart.Axis(1).GridMinor.Line = CType(_pieChart.Axis(0).GridMinor.Line.Clone, LegendStructures.LineGroupsStructure)
 
             Case SplitButton04.Name
-                _currentCode = 309
+                _ghostAction = 309
                 A = StringTable.ReadString(55568)
                 AxisHelper.ShowLineStyleDialog(A, SplitButton04, _pieChart.GridLine1(1).Line, _pieChart.GridLine1(1).LineAddEnds, _dialogMode)
 
             Case SplitButton03.Name
-                _currentCode = 310
+                _ghostAction = 310
                 A = StringTable.ReadString(55635)
                 AxisHelper.ShowLineStyleDialog(A, SplitButton03, _pieChart.GridLine2(1).Line, _pieChart.GridLine2(1).LineAddEnds, _dialogMode)
 
             Case SplitButton10.Name
-                _currentCode = 307
+                _ghostAction = 307
                 A = StringTable.ReadString(55702)
                 AxisHelper.ShowLineStyleDialog(A, SplitButton10, _pieChart.Axis(3).GridMajor.Line, _pieChart.Axis(3).GridMajor.LineAddEnds, _dialogMode)
                 ' Axis(3) is edited and Axis(2) follows, the same pairing as Axis(0) and Axis(1)
@@ -77,41 +77,41 @@ Partial Public NotInheritable Class PieChartFrm
                 _pieChart.Axis(2).GridMajor.Line = CType(_pieChart.Axis(3).GridMajor.Line.Clone, LegendStructures.LineGroupsStructure)
 
             Case SplitButton09.Name
-                _currentCode = 308
+                _ghostAction = 308
                 A = StringTable.ReadString(55771)
                 AxisHelper.ShowLineStyleDialog(A, SplitButton09, _pieChart.Axis(3).GridMinor.Line, _pieChart.Axis(3).GridMinor.LineAddEnds, _dialogMode)
                 _pieChart.Axis(2).GridMinor.Line = CType(_pieChart.Axis(3).GridMinor.Line.Clone, LegendStructures.LineGroupsStructure)
 
             Case SplitButton08.Name
-                _currentCode = 311
+                _ghostAction = 311
                 A = StringTable.ReadString(55568)
                 AxisHelper.ShowLineStyleDialog(A, SplitButton08, _pieChart.GridLine1(0).Line, _pieChart.GridLine1(0).LineAddEnds, _dialogMode)
 
             Case SplitButton07.Name
-                _currentCode = 312
+                _ghostAction = 312
                 A = StringTable.ReadString(55840)
                 AxisHelper.ShowLineStyleDialog(A, SplitButton07, _pieChart.GridLine2(0).Line, _pieChart.GridLine2(0).LineAddEnds, _dialogMode)
 
             Case SplitButtonFirst.Name
-                _currentCode = 329
+                _ghostAction = 329
                 A = StringTable.ReadString(55907)
                 AxisHelper.ShowLineStyleDialog(A, SplitButtonFirst, _pieChart.PlotData.BackgroundFrame, _pieChart.PlotData.BackgroundFrameAddEnds, _dialogMode)
 
             Case ExportSplitButton.Name
-                _currentCode = 319
+                _ghostAction = 319
                 A = StringTable.ReadString(55964)
                 AxisHelper.ShowLineStyleDialog(A, ExportSplitButton, _pieChart.Legend.Frame, _pieChart.Legend.FrameAddEnds, _dialogMode)
 
             Case SplitButtonMain.Name
                 I = CheckedListBox16.SelectedIndex + 1
-                _currentCode = 320
+                _ghostAction = 320
                 ' The title is built as text, number, text. For example, the third list row gives
                 ' I = 3 between the two strings.
                 A = StringTable.ReadString(56013) & I.ToString & StringTable.ReadString(55239)
                 AxisHelper.ShowLineStyleDialog(A, SplitButtonMain, _pieChart.Line(I).Line, _pieChart.Line(I).LineAddEnds, _dialogMode)
 
             Case BtnConnectingLineFormat.Name
-                _currentCode = 829
+                _ghostAction = 829
                 A = StringTable.ReadString(52759)
                 ' GLine(0) is the shared connecting-line format. Per-item formats are picked from
                 ' CheckedList96 and start at index 1.
@@ -119,7 +119,7 @@ Partial Public NotInheritable Class PieChartFrm
 
             Case BtnGLineCustomConnectingLineFormat.Name
                 J = CheckedList96.SelectedIndex + 1
-                _currentCode = 830
+                _ghostAction = 830
                 A = StringTable.ReadString(314555) & J.ToString & StringTable.ReadString(55239)
                 AxisHelper.ShowLineStyleDialog(A, BtnGLineCustomConnectingLineFormat, _pieChart.ConnectingLines.GLine(J).LineFormat, _dialogMode)
 
@@ -158,13 +158,13 @@ Partial Public NotInheritable Class PieChartFrm
     Private Sub PickFillColor(ByVal sender As Object, ByVal e As EventArgs)
         Select Case CType(sender, SplitButton).Name
             Case SplitButton022.Name
-                _currentCode = 44
+                _ghostAction = 44
                 PlotRenderer3.EditFill(SplitButton022, _pieChart.PlotData.BackgroundFill, _dialogMode)
             Case SplitButton012.Name
-                _currentCode = 45
+                _ghostAction = 45
                 PlotRenderer3.EditFill(SplitButton012, _pieChart.PlotData.InteriorFill, _dialogMode)
             Case PrintSplitButton.Name
-                _currentCode = 43
+                _ghostAction = 43
                 PlotRenderer3.EditFill(PrintSplitButton, _pieChart.Legend.Fill, _dialogMode)
         End Select
 
@@ -200,7 +200,7 @@ Partial Public NotInheritable Class PieChartFrm
         Select Case CType(sender, SplitButton).Name
             Case SplitButtonSecond.Name
                 Dim I As Integer = CheckedListBox18.SelectedIndex + 1
-                _currentCode = 46
+                _ghostAction = 46
                 ' The edited group index is kept in _pieFieldA before the editor opens.
                 _pieFieldA = I
                 PlotRenderer3.EditSymbol(_pieChart.ExtraSymbols.Group(I), StringTable.ReadString(56079) & I.ToString, _dialogMode)

@@ -913,7 +913,7 @@ Partial Public NotInheritable Class PieChartFrm
     Private _labelTexts() As String
     Private _buttonTexts() As String
     Private _lastIndex As Integer
-    Private _currentCode As Integer
+    Private _ghostAction As Integer
     ''' <summary>
     ''' Friend fields can be read and overwritten by any code in the assembly with no validation in
     ''' between. Changing the type or meaning of one of these affects callers outside this class.

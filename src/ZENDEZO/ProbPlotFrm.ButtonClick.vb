@@ -21,307 +21,307 @@ Partial Public NotInheritable Class ProbPlotFrm
                 ' cases further down edit. For example, Txt1 and BtnTitle both target
                 ' Labs.Title1(2), and Txt3 and BtnFootnote both target Labs.Title1(3).
                 Case Txt1.Name
-                    _operationCode = 101
+                    _ghostAction = 101
                     AxisHelper.EditTextLine(2, 0, "", _probPlot.Labs.Title1(2), FormTypeIndex)
                 Case Txt2.Name
-                    _operationCode = 102
+                    _ghostAction = 102
                     AxisHelper.EditTextLine(2, 0, "", _probPlot.Labs.Title2(2), FormTypeIndex)
                 Case Txt3.Name
-                    _operationCode = 103
+                    _ghostAction = 103
                     AxisHelper.EditTextLine(3, 0, "", _probPlot.Labs.Title1(3), FormTypeIndex)
                 Case Txt4.Name
-                    _operationCode = 104
+                    _ghostAction = 104
                     AxisHelper.EditTextLine(3, 0, "", _probPlot.Labs.Title2(3), FormTypeIndex)
                 Case Txt5.Name
-                    _operationCode = 105
+                    _ghostAction = 105
                     AxisHelper.EditTextLine(0, 1, "", _probPlot.Labs.Title1(0), FormTypeIndex)
                 Case TxtAna.Name
-                    _operationCode = 106
+                    _ghostAction = 106
                     AxisHelper.EditTextLine(0, 1, "", _probPlot.Labs.Title2(0), FormTypeIndex)
                 Case TxtFR.Name
-                    _operationCode = 107
+                    _ghostAction = 107
                     AxisHelper.EditTextLine(1, 1, "", _probPlot.Labs.Title1(1), FormTypeIndex)
                 Case TxtConf.Name
-                    _operationCode = 108
+                    _ghostAction = 108
                     AxisHelper.EditTextLine(1, 1, "", _probPlot.Labs.Title2(1), FormTypeIndex)
                 ' Axes 0 and 1 are the vertical pair and 2 and 3 the horizontal pair. This matches
                 ' the tick flags, the reset buttons and the new-line extents below.
                 Case TxtAxisLabel1.Name
-                    _operationCode = 109
+                    _ghostAction = 109
                     AxisHelper.EditTextLine(0, 2, "", _probPlot.Axis(0).Label, FormTypeIndex)
                 Case TxtAxisLabel2.Name
-                    _operationCode = 110
+                    _ghostAction = 110
                     AxisHelper.EditTextLine(1, 2, "", _probPlot.Axis(1).Label, FormTypeIndex)
                 Case TxtAxisLabel3.Name
-                    _operationCode = 111
+                    _ghostAction = 111
                     AxisHelper.EditTextLine(2, 0, "", _probPlot.Axis(2).Label, FormTypeIndex)
                 Case TxtAxisLabel4.Name
-                    _operationCode = 112
+                    _ghostAction = 112
                     AxisHelper.EditTextLine(3, 0, "", _probPlot.Axis(3).Label, FormTypeIndex)
                 Case TxtHistoB.Name
-                    _operationCode = 113
+                    _ghostAction = 113
                     AxisHelper.EditTextLine(0, 13, "", _probPlot.Axis(0).Ref.Label, FormTypeIndex)
                 Case TxtHistoFill.Name
-                    _operationCode = 114
+                    _ghostAction = 114
                     AxisHelper.EditTextLine(1, 13, "", _probPlot.Axis(1).Ref.Label, FormTypeIndex)
                 Case TxtMarginal.Name
-                    _operationCode = 115
+                    _ghostAction = 115
                     AxisHelper.EditTextLine(2, 3, "", _probPlot.Axis(2).Ref.Label, FormTypeIndex)
                 Case TxtDensityEst.Name
-                    _operationCode = 116
+                    _ghostAction = 116
                     AxisHelper.EditTextLine(3, 3, "", _probPlot.Axis(3).Ref.Label, FormTypeIndex)
                 Case TxtCheck.Name
-                    _operationCode = 117
+                    _ghostAction = 117
                     AxisHelper.EditTextLine(2, 3, "", _probPlot.Legend.Label, FormTypeIndex)
                 Case TxtLWd1.Name
-                    _operationCode = 118
+                    _ghostAction = 118
                     AxisHelper.EditTextLine(2, 3, "", _probPlot.Legend.Label2, FormTypeIndex)
                 Case BtnTitle.Name
-                    _operationCode = 1
+                    _ghostAction = 1
                     AxisHelper.EditTextFormat(BtnTitle, _probPlot.Labs.Title1(2), "", FormTypeIndex)
                 Case BtnSubTitle.Name
-                    _operationCode = 2
+                    _ghostAction = 2
                     AxisHelper.EditTextFormat(BtnSubTitle, _probPlot.Labs.Title2(2), "", FormTypeIndex)
                 Case BtnFootnote.Name
-                    _operationCode = 3
+                    _ghostAction = 3
                     AxisHelper.EditTextFormat(BtnFootnote, _probPlot.Labs.Title1(3), "", FormTypeIndex)
                 Case BtnSource.Name
-                    _operationCode = 4
+                    _ghostAction = 4
                     AxisHelper.EditTextFormat(BtnSource, _probPlot.Labs.Title2(3), "", FormTypeIndex)
                 Case BtnAnalysis1.Name
-                    _operationCode = 5
+                    _ghostAction = 5
                     AxisHelper.EditTextFormat(BtnAnalysis1, _probPlot.Labs.Title1(0), "", FormTypeIndex)
                 Case BtnAnalysis2.Name
-                    _operationCode = 6
+                    _ghostAction = 6
                     AxisHelper.EditTextFormat(BtnAnalysis2, _probPlot.Labs.Title2(0), "", FormTypeIndex)
                 Case BtnAnalysis3.Name
-                    _operationCode = 7
+                    _ghostAction = 7
                     AxisHelper.EditTextFormat(BtnAnalysis3, _probPlot.Labs.Title1(1), "", FormTypeIndex)
                 Case BtnAnalysis4.Name
-                    _operationCode = 8
+                    _ghostAction = 8
                     AxisHelper.EditTextFormat(BtnAnalysis4, _probPlot.Labs.Title2(1), "", FormTypeIndex)
                 Case BtnLegendLabel.Name
-                    _operationCode = 9
+                    _ghostAction = 9
                     AxisHelper.EditTextFormat(BtnLegendLabel, _probPlot.Legend.Label, "", FormTypeIndex)
                 Case BtnLegendLabel2.Name
                     ' 34 is taken out of the 1 to 42 run here. The next case continues the run at
                     ' 10.
-                    _operationCode = 34
+                    _ghostAction = 34
                     AxisHelper.EditTextFormat(BtnLegendLabel2, _probPlot.Legend.Label2, "", FormTypeIndex)
                 Case BtnAxisRef1.Name
-                    _operationCode = 10
+                    _ghostAction = 10
                     AxisHelper.EditTextFormat(BtnAxisRef1, _probPlot.Axis(0).Ref.Label, "", FormTypeIndex)
                 Case BtnAxisRef2.Name
-                    _operationCode = 11
+                    _ghostAction = 11
                     AxisHelper.EditTextFormat(BtnAxisRef2, _probPlot.Axis(1).Ref.Label, "", FormTypeIndex)
                 Case BtnAxisRef3.Name
-                    _operationCode = 12
+                    _ghostAction = 12
                     AxisHelper.EditTextFormat(BtnAxisRef3, _probPlot.Axis(2).Ref.Label, "", FormTypeIndex)
                 Case BtnAxisRef4.Name
-                    _operationCode = 13
+                    _ghostAction = 13
                     AxisHelper.EditTextFormat(BtnAxisRef4, _probPlot.Axis(3).Ref.Label, "", FormTypeIndex)
                 Case BtnAxisLabel1.Name
-                    _operationCode = 14
+                    _ghostAction = 14
                     AxisHelper.EditTextFormat(BtnAxisLabel1, _probPlot.Axis(0).Label, "", FormTypeIndex)
                 Case BtnAxisLabel2.Name
-                    _operationCode = 15
+                    _ghostAction = 15
                     AxisHelper.EditTextFormat(BtnAxisLabel2, _probPlot.Axis(1).Label, "", FormTypeIndex)
                 Case BtnAxisLabel3.Name
-                    _operationCode = 16
+                    _ghostAction = 16
                     AxisHelper.EditTextFormat(BtnAxisLabel3, _probPlot.Axis(2).Label, "", FormTypeIndex)
                 Case BtnAxisLabel4.Name
-                    _operationCode = 17
+                    _ghostAction = 17
                     AxisHelper.EditTextFormat(BtnAxisLabel4, _probPlot.Axis(3).Label, "", FormTypeIndex)
                 Case BtnGroupTitle.Name
-                    _operationCode = 18
+                    _ghostAction = 18
                     AxisHelper.EditTextFormat(BtnGroupTitle, _probPlot.Legend.GLab(0).TxT, "", FormTypeIndex)
                 Case BtnGroupTitleFont.Name
-                    _operationCode = 19
+                    _ghostAction = 19
                     AxisHelper.EditTextLine(2, 3, "", _probPlot.Legend.GLab(0).TxT, FormTypeIndex)
                 Case BtnGroupEntryFont.Name
-                    _operationCode = 20
+                    _ghostAction = 20
                     ' List boxes are zero-based and the order arrays one-based, hence
                     ' SelectedIndex + 1. Grp is the GLab slot of the entry shown at that row, not
                     ' the row itself; slot 0 holds the group title.
                     Dim Grp As Integer = _probPlot.Legend.GroupOrder(LstGroups.SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, "" & Grp.ToString & "", _probPlot.Legend.GLab(Grp).TxT, FormTypeIndex)
                 Case BtnGroupEntry.Name
-                    _operationCode = 21
+                    _ghostAction = 21
                     Dim Grp As Integer = _probPlot.Legend.GroupOrder(LstGroups.SelectedIndex + 1)
                     AxisHelper.EditTextFormat(BtnGroupEntry, _probPlot.Legend.GLab(Grp).TxT, "" & Grp.ToString & "", FormTypeIndex)
                 Case BtnTrendTitle.Name
-                    _operationCode = 22
+                    _ghostAction = 22
                     AxisHelper.EditTextFormat(BtnTrendTitle, _probPlot.Legend.TLab(0).TxT, "" & _captionText & "", FormTypeIndex)
                 Case BtnTrendEntry.Name
-                    _operationCode = 23
+                    _ghostAction = 23
                     Dim Trend As Integer = _groupIndexMap(LstTrends.SelectedIndex + 1)
                     AxisHelper.EditTextFormat(BtnTrendEntry, _probPlot.Legend.TLab(Trend).TxT, "" & _captionText & "" & _labelTexts4(Trend) & "", FormTypeIndex)
                 Case BtnTrendTitleFont.Name
-                    _operationCode = 24
+                    _ghostAction = 24
                     AxisHelper.EditTextLine(2, 3, "" & _captionText & "", _probPlot.Legend.TLab(0).TxT, FormTypeIndex)
                 Case BtnTrendEntryFont.Name
-                    _operationCode = 25
+                    _ghostAction = 25
                     Dim Trend As Integer = _groupIndexMap(LstTrends.SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, "" & _captionText & "" & _labelTexts4(Trend) & "", _probPlot.Legend.TLab(Trend).TxT, FormTypeIndex)
                 Case BtnVarTitle.Name
-                    _operationCode = 26
+                    _ghostAction = 26
                     AxisHelper.EditTextFormat(BtnVarTitle, _probPlot.Legend.VLab(0).TxT, "", FormTypeIndex)
                 Case BtnVarEntry.Name
-                    _operationCode = 27
+                    _ghostAction = 27
                     Dim Var As Integer = _vLabIndexes(LstVars.SelectedIndex + 1)
                     AxisHelper.EditTextFormat(BtnVarEntry, _probPlot.Legend.VLab(Var).TxT, "" & Var.ToString & "", FormTypeIndex)
                 Case BtnVarTitleFont.Name
-                    _operationCode = 28
+                    _ghostAction = 28
                     AxisHelper.EditTextLine(2, 3, "", _probPlot.Legend.VLab(0).TxT, FormTypeIndex)
                 Case BtnVarEntryFont.Name
-                    _operationCode = 29
+                    _ghostAction = 29
                     Dim Var As Integer = _vLabIndexes(LstVars.SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, "" & Var.ToString & "", _probPlot.Legend.VLab(Var).TxT, FormTypeIndex)
                 Case BtnSymTitle.Name
-                    _operationCode = 30
+                    _ghostAction = 30
                     AxisHelper.EditTextFormat(BtnSymTitle, _probPlot.Legend.SLab(0).TxT, "", FormTypeIndex)
                 Case BtnSymEntry.Name
-                    _operationCode = 31
+                    _ghostAction = 31
                     Dim Sym As Integer = _sLabIndexes(LstSymRefs.SelectedIndex + 1)
                     AxisHelper.EditTextFormat(BtnSymEntry, _probPlot.Legend.SLab(Sym).TxT, "" & Sym.ToString & "", FormTypeIndex)
                 Case BtnSymTitleFont.Name
-                    _operationCode = 32
+                    _ghostAction = 32
                     AxisHelper.EditTextLine(2, 3, "", _probPlot.Legend.SLab(0).TxT, FormTypeIndex)
                 Case BtnSymEntryFont.Name
-                    _operationCode = 33
+                    _ghostAction = 33
                     Dim Sym As Integer = _sLabIndexes(LstSymRefs.SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, "" & Sym.ToString & "", _probPlot.Legend.SLab(Sym).TxT, FormTypeIndex)
                 Case BtnGroupLegendTitle.Name
-                    _operationCode = 35
+                    _ghostAction = 35
                     Dim Grp As Integer = _probPlot.Legend.GroupOrder(LstGroups.SelectedIndex + 1)
                     AxisHelper.EditTextFormat(BtnGroupLegendTitle, _probPlot.Legend.GLab(Grp).Title, "", FormTypeIndex)
                 Case BtnGroupLegendTitleFont.Name
-                    _operationCode = 36
+                    _ghostAction = 36
                     Dim Grp As Integer = _probPlot.Legend.GroupOrder(LstGroups.SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, "" & Grp.ToString & "", _probPlot.Legend.GLab(Grp).Title, FormTypeIndex)
                 Case BtnTrendLegendTitle.Name
-                    _operationCode = 37
+                    _ghostAction = 37
                     Dim Trend As Integer = _groupIndexMap(LstTrends.SelectedIndex + 1)
                     AxisHelper.EditTextFormat(BtnTrendLegendTitle, _probPlot.Legend.TLab(Trend).Title, "", FormTypeIndex)
                 Case BtnTrendLegendTitleFont.Name
-                    _operationCode = 38
+                    _ghostAction = 38
                     Dim Trend As Integer = _groupIndexMap(LstTrends.SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, "" & _captionText & "" & Trend.ToString & "", _probPlot.Legend.TLab(Trend).Title, FormTypeIndex)
                 Case BtnVarLegendTitle.Name
-                    _operationCode = 39
+                    _ghostAction = 39
                     Dim Var As Integer = _vLabIndexes(LstVars.SelectedIndex + 1)
                     AxisHelper.EditTextFormat(BtnVarLegendTitle, _probPlot.Legend.VLab(Var).Title, "", FormTypeIndex)
                 Case BtnVarLegendTitleFont.Name
-                    _operationCode = 40
+                    _ghostAction = 40
                     Dim Var As Integer = _vLabIndexes(LstVars.SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, "" & Var.ToString & "", _probPlot.Legend.VLab(Var).Title, FormTypeIndex)
                 Case BtnSymLegendTitle.Name
-                    _operationCode = 41
+                    _ghostAction = 41
                     Dim Sym As Integer = _sLabIndexes(LstSymRefs.SelectedIndex + 1)
                     AxisHelper.EditTextFormat(BtnSymLegendTitle, _probPlot.Legend.SLab(Sym).Title, "", FormTypeIndex)
                 Case BtnSymLegendTitleFont.Name
-                    _operationCode = 42
+                    _ghostAction = 42
                     Dim Sym As Integer = _sLabIndexes(LstSymRefs.SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, "" & Sym.ToString & "", _probPlot.Legend.SLab(Sym).Title, FormTypeIndex)
                 Case BtnTickV1Major.Name
-                    _operationCode = 201
+                    _ghostAction = 201
                     ' The second-to-last argument is 0 for the vertical axes (0, 1) and 1 for the
                     ' horizontal axes (2, 3).
                     AxisHelper.EditTickmarks(0, BtnTickV1Major, _probPlot.Axis(0).Line, _probPlot.Axis(0).TickMajor, "", 0, FormTypeIndex)
                 Case BtnTickV1Minor.Name
-                    _operationCode = 202
+                    _ghostAction = 202
                     AxisHelper.EditTickmarks(0, BtnTickV1Minor, _probPlot.Axis(0).Line, _probPlot.Axis(0).TickMinor, "", 0, FormTypeIndex)
                 Case BtnTickV2Major.Name
-                    _operationCode = 203
+                    _ghostAction = 203
                     AxisHelper.EditTickmarks(0, BtnTickV2Major, _probPlot.Axis(1).Line, _probPlot.Axis(1).TickMajor, "", 0, FormTypeIndex)
                 Case BtnTickV2Minor.Name
-                    _operationCode = 204
+                    _ghostAction = 204
                     AxisHelper.EditTickmarks(0, BtnTickV2Minor, _probPlot.Axis(1).Line, _probPlot.Axis(1).TickMinor, "", 0, FormTypeIndex)
                 Case BtnTickH1Major.Name
-                    _operationCode = 205
+                    _ghostAction = 205
                     AxisHelper.EditTickmarks(0, BtnTickH1Major, _probPlot.Axis(2).Line, _probPlot.Axis(2).TickMajor, "", 1, FormTypeIndex)
                 Case BtnTickH1Minor.Name
-                    _operationCode = 206
+                    _ghostAction = 206
                     AxisHelper.EditTickmarks(0, BtnTickH1Minor, _probPlot.Axis(2).Line, _probPlot.Axis(2).TickMinor, "", 1, FormTypeIndex)
                 Case BtnTickH2Major.Name
-                    _operationCode = 207
+                    _ghostAction = 207
                     AxisHelper.EditTickmarks(0, BtnTickH2Major, _probPlot.Axis(3).Line, _probPlot.Axis(3).TickMajor, "", 1, FormTypeIndex)
                 Case BtnTickH2Minor.Name
-                    _operationCode = 208
+                    _ghostAction = 208
                     AxisHelper.EditTickmarks(0, BtnTickH2Minor, _probPlot.Axis(3).Line, _probPlot.Axis(3).TickMinor, "", 1, FormTypeIndex)
                 ' Both reset buttons of a pair run the same action and share one code.
                 Case BtnResetHorz1.Name, BtnResetHorz2.Name
-                    _operationCode = 217
+                    _ghostAction = 217
                     AxisHelper.EditAxisGrids(_probPlot.Axis(2), _probPlot.Axis(3), _counter11, _counter13, "", FormTypeIndex, False)
                 Case BtnResetVert1.Name, BtnResetVert2.Name
-                    _operationCode = 218
+                    _ghostAction = 218
                     AxisHelper.EditAxisGrids(_probPlot.Axis(0), _probPlot.Axis(1), _counter12, _counter14, "", FormTypeIndex, False)
                 Case BtnMeta1.Name
-                    _operationCode = 219
+                    _ghostAction = 219
                     PlotFormFactory.ShowAxisExtendDialog(_probPlot.Meta, "", FormTypeIndex)
                 ' Same editor and target as BtnMeta1; only the recorded code differs.
                 Case BtnMeta2.Name
-                    _operationCode = 220
+                    _ghostAction = 220
                     PlotFormFactory.ShowAxisExtendDialog(_probPlot.Meta, "", FormTypeIndex)
                 Case BtnFormat1.Name
-                    _operationCode = 230
+                    _ghostAction = 230
                     AxisHelper.EditNumberFormat("", _probPlot.Axis(0).Ref.Format, FormTypeIndex)
                 Case BtnFormat2.Name
-                    _operationCode = 231
+                    _ghostAction = 231
                     AxisHelper.EditNumberFormat("", _probPlot.Axis(1).Ref.Format, FormTypeIndex)
                 Case BtnFormat3.Name
-                    _operationCode = 232
+                    _ghostAction = 232
                     AxisHelper.EditNumberFormat("", _probPlot.Axis(2).Ref.Format, FormTypeIndex)
                 Case BtnFormat4.Name
-                    _operationCode = 233
+                    _ghostAction = 233
                     AxisHelper.EditNumberFormat("", _probPlot.Axis(3).Ref.Format, FormTypeIndex)
                 Case BtnBoxVert.Name
-                    _operationCode = 313
+                    _ghostAction = 313
                     PlotRenderer3.EditBorderBoxPlot("", BtnBoxVert, _probPlot.BorderBoxVert, FormTypeIndex)
                 Case BtnBoxHort.Name
-                    _operationCode = 314
+                    _ghostAction = 314
                     PlotRenderer3.EditBorderBoxPlot("", BtnBoxHort, _probPlot.BorderBoxHort, FormTypeIndex)
                 Case BtnDotVert.Name
-                    _operationCode = 315
+                    _ghostAction = 315
                     PlotRenderer3.EditBorderDotPlot("", BtnDotVert, _probPlot.BorderDotVert, FormTypeIndex)
                 Case BtnDotHort.Name
-                    _operationCode = 316
+                    _ghostAction = 316
                     PlotRenderer3.EditBorderDotPlot("", BtnDotHort, _probPlot.BorderDotHort, FormTypeIndex)
                 Case BtnComment.Name
-                    _operationCode = 321
+                    _ghostAction = 321
                     AxisHelper.EditTextFormat(BtnComment, _probPlot.Labs.Comments(LstComments.SelectedIndex + 1), "", FormTypeIndex)
                 Case _btnHistoVert.Name
-                    _operationCode = 324
+                    _ghostAction = 324
                     PlotRenderer3.EditBorderHisto("", _btnHistoVert, _probPlot.BorderHistoVert, FormTypeIndex)
                 Case _btnHistoHort.Name
-                    _operationCode = 325
+                    _ghostAction = 325
                     PlotRenderer3.EditBorderHisto("", _btnHistoHort, _probPlot.BorderHistoHort, FormTypeIndex)
                 Case _btnDTraceVert.Name
-                    _operationCode = 326
+                    _ghostAction = 326
                     PlotRenderer3.EditBorderDTrace("", _btnDTraceVert, _probPlot.BorderDTraceVert, FormTypeIndex)
                 Case _btnDTraceHort.Name
-                    _operationCode = 327
+                    _ghostAction = 327
                     PlotRenderer3.EditBorderDTrace("", _btnDTraceHort, _probPlot.BorderDTraceHort, FormTypeIndex)
                 Case BtnDataLabel.Name
-                    _operationCode = 461
+                    _ghostAction = 461
                     AxisHelper.EditTextFormat(BtnDataLabel, _probPlot.DataLabel, "", FormTypeIndex)
                 Case BtnDataLabelFont.Name
-                    _operationCode = 462
+                    _ghostAction = 462
                     AxisHelper.EditTextLine(3, 3, "", _probPlot.DataLabel, FormTypeIndex)
                 Case _btnSymbols.Name
-                    _operationCode = 600
+                    _ghostAction = 600
                     ' Copied from the defaults before the editor opens, as the existing note says,
                     ' so MakeChart sees one value.
                     _probPlot.Symbols.ShowRadiusPct = _inputData.SPL.ShowRadiusPct 'Set them all the same for MakeChart
                     AxisHelper.ShowSymbolFormatDialog("Data Labels on Graph", _probPlot.Symbols, FormTypeIndex)
                 Case BtnRegLine.Name
-                    _operationCode = 601
+                    _ghostAction = 601
                     AxisHelper.ShowLineFormDialog("Regr Line", _probPlot.RegLine.Line, _probPlot.RegLine.LineAddEnds, True, "", Enums._SourceType.Symbols, AxisHelper.ToFillGroups(_probPlot.Symbols), FormTypeIndex, False, 0)
                 Case BtnResidLine.Name
-                    _operationCode = 602
+                    _ghostAction = 602
                     AxisHelper.ShowLineFormDialog("Residual Line", _probPlot.ResidLine.Line, _probPlot.ResidLine.LineAddEnds, True, "", Enums._SourceType.Symbols, AxisHelper.ToFillGroups(_probPlot.Symbols), FormTypeIndex, False, 0)
                 Case BtnCLInd.Name
-                    _operationCode = 604
+                    _ghostAction = 604
                     AxisHelper.ShowLineFormDialog("CL Ind", _probPlot.ConfLineIndicator.Line, _probPlot.ConfLineIndicator.LineAddEnds, True, "", Enums._SourceType.Symbols, AxisHelper.ToFillGroups(_probPlot.Symbols), FormTypeIndex, False, 0)
                 ' Line(1..NumLines) hold the plot lines. The new line spans the reference range of
                 ' axis 2 in X and axis 0 in Y, stored as strings.
@@ -507,9 +507,9 @@ Partial Public NotInheritable Class ProbPlotFrm
                     _counter15 = 1
                 Case Else
                     ' An unlisted button clears the code. The plot is still redrawn.
-                    _operationCode = 0
+                    _ghostAction = 0
             End Select
-            ' The add, delete, move and OK cases leave _operationCode at its previous value.
+            ' The add, delete, move and OK cases leave _ghostAction at its previous value.
             If RedrawChart Then
                 StartBackgroundRedraw()
             End If

@@ -13,7 +13,7 @@ Namespace ZENDEZO
             ' Each branch assigns the result of Clone on a stored default rather than the default
             ' object itself. CType raises InvalidCastException if Clone returns another type.
             ' Codes not listed here change nothing.
-            Select Case _operationCode
+            Select Case _ghostAction
                 Case 1 'title 1 Lines
                     ' Odd codes 1 to 7 reset a Title1 row and even codes 2 to 8 reset a Title2
                     ' row. Codes 1 and 2 go to row 2, 3 and 4 to row 3, 5 and 6 to row 0, and 7

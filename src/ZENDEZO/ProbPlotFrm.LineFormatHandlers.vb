@@ -77,62 +77,62 @@ Partial Public NotInheritable Class ProbPlotFrm
         ButtonObj = CType(sender, RenlevoControls.SplitButton)
 
         If ButtonObj.Name = AxesLine2Button.Name Then
-            ' Each button sets its own code in _operationCode before its dialog opens, so the
+            ' Each button sets its own code in _ghostAction before its dialog opens, so the
             ' field always names the element that was last edited.
-            _operationCode = 301
+            _ghostAction = 301
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55254), AxesLine2Button, _probPlot.Axis(0).Line, _probPlot.Axis(0).LineAddEnds, FormTypeIndex)
         ElseIf ButtonObj.Name = AxesLine3Button.Name Then
-            _operationCode = 302
+            _ghostAction = 302
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55297), AxesLine3Button, _probPlot.Axis(1).Line, _probPlot.Axis(1).LineAddEnds, FormTypeIndex)
         ElseIf ButtonObj.Name = AxesLine4Button.Name Then
-            _operationCode = 303
+            _ghostAction = 303
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55342), AxesLine4Button, _probPlot.Axis(2).Line, _probPlot.Axis(2).LineAddEnds, FormTypeIndex)
         ElseIf ButtonObj.Name = AxesLine5Button.Name Then
-            _operationCode = 304
+            _ghostAction = 304
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55383), AxesLine5Button, _probPlot.Axis(3).Line, _probPlot.Axis(3).LineAddEnds, FormTypeIndex)
         ElseIf ButtonObj.Name = GridLine2Button.Name Then
-            _operationCode = 305
+            _ghostAction = 305
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55430), GridLine2Button, _probPlot.Axis(0).GridMajor.Line, _probPlot.Axis(0).GridMajor.LineAddEnds, FormTypeIndex)
             ' Axis(1) is synced only after the dialog has returned, so it takes whatever Axis(0)
             ' ended up with.
             _probPlot.Axis(1).GridMajor.Line = CType(_probPlot.Axis(0).GridMajor.Line.Clone, LegendStructures.LineGroupsStructure)
         ElseIf ButtonObj.Name = GridLine3Button.Name Then
-            _operationCode = 306
+            _ghostAction = 306
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55499), GridLine3Button, _probPlot.Axis(0).GridMinor.Line, _probPlot.Axis(0).GridMinor.LineAddEnds, FormTypeIndex)
             _probPlot.Axis(1).GridMinor.Line = CType(_probPlot.Axis(0).GridMinor.Line.Clone, LegendStructures.LineGroupsStructure)
         ElseIf ButtonObj.Name = RegrPercentLineButton.Name Then
-            _operationCode = 309
+            _ghostAction = 309
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55568), RegrPercentLineButton, _probPlot.GridLine1(1).Line, _probPlot.GridLine1(1).LineAddEnds, FormTypeIndex)
         ElseIf ButtonObj.Name = MeanVarPctLineButton.Name Then
-            _operationCode = 310
+            _ghostAction = 310
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55635), MeanVarPctLineButton, _probPlot.GridLine2(1).Line, _probPlot.GridLine2(1).LineAddEnds, FormTypeIndex)
         ElseIf ButtonObj.Name = GridLine4Button.Name Then
-            _operationCode = 307
+            _ghostAction = 307
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55702), GridLine4Button, _probPlot.Axis(3).GridMajor.Line, _probPlot.Axis(3).GridMajor.LineAddEnds, FormTypeIndex)
             ' Axis(3) is the edited source here too, and Axis(2) copies it once the dialog closes.
             _probPlot.Axis(2).GridMajor.Line = CType(_probPlot.Axis(3).GridMajor.Line.Clone, LegendStructures.LineGroupsStructure)
         ElseIf ButtonObj.Name = GridLine5Button.Name Then
-            _operationCode = 308
+            _ghostAction = 308
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55771), GridLine5Button, _probPlot.Axis(3).GridMinor.Line, _probPlot.Axis(3).GridMinor.LineAddEnds, FormTypeIndex)
             _probPlot.Axis(2).GridMinor.Line = CType(_probPlot.Axis(3).GridMinor.Line.Clone, LegendStructures.LineGroupsStructure)
         ElseIf ButtonObj.Name = UpCensorLineButton.Name Then
-            _operationCode = 311
+            _ghostAction = 311
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55568), UpCensorLineButton, _probPlot.GridLine1(0).Line, _probPlot.GridLine1(0).LineAddEnds, FormTypeIndex)
         ElseIf ButtonObj.Name = DownCensorLineButton.Name Then
-            _operationCode = 312
+            _ghostAction = 312
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55840), DownCensorLineButton, _probPlot.GridLine2(0).Line, _probPlot.GridLine2(0).LineAddEnds, FormTypeIndex)
         ElseIf ButtonObj.Name = AxesLine1Button.Name Then
-            _operationCode = 329
+            _ghostAction = 329
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55907), AxesLine1Button, _probPlot.PlotData.BackgroundFrame, _probPlot.PlotData.BackgroundFrameAddEnds, FormTypeIndex)
         ElseIf ButtonObj.Name = LegendLine1Button.Name Then
-            _operationCode = 319
+            _ghostAction = 319
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55964), LegendLine1Button, _probPlot.Legend.Frame, _probPlot.Legend.FrameAddEnds, FormTypeIndex)
         ElseIf ButtonObj.Name = LineDropSelButton.Name Then
             Dim Index As Integer
             ' Same one-based mapping as the preview handler. The number also goes into the dialog
             ' title, so selector index 1 shows 2.
             Index = GetCheckedListBox5().SelectedIndex + 1
-            _operationCode = 320
+            _ghostAction = 320
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(56013) + Index.ToString + StringTable.ReadString(55239) _
                                        , LineDropSelButton, _probPlot.Line(Index).Line, _probPlot.Line(Index).LineAddEnds, FormTypeIndex)
         End If

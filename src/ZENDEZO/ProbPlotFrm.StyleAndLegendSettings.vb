@@ -22,19 +22,19 @@ Partial Public NotInheritable Class ProbPlotFrm
                 Case SplitButtonControl31.Name
                     ' Each split button sets its own operation code before the edit, so later
                     ' handling knows which fill changed.
-                    _operationCode = 44
+                    _ghostAction = 44
                     b = SplitButtonControl31
                     PlotRenderer3.EditFill(b, _probPlot.PlotData.BackgroundFill, FormTypeIndex)
                     ' The button is stored back through its setter after EditFill has had the
                     ' chance to repaint it.
                     SplitButtonControl31 = CType(b, SplitButton)
                 Case SplitButtonControl30.Name
-                    _operationCode = 45
+                    _ghostAction = 45
                     b = SplitButtonControl30
                     PlotRenderer3.EditFill(b, _probPlot.PlotData.InteriorFill, FormTypeIndex)
                     SplitButtonControl30 = CType(b, SplitButton)
                 Case SplitButtonSlot32.Name
-                    _operationCode = 43
+                    _ghostAction = 43
                     b = SplitButtonSlot32
                     PlotRenderer3.EditFill(b, _probPlot.Legend.Fill, FormTypeIndex)
                     SplitButtonSlot32 = CType(b, SplitButton)
@@ -86,7 +86,7 @@ Partial Public NotInheritable Class ProbPlotFrm
             Select Case .Name
                 Case GetSplitButton022().Name
                     h = GetCheckedListBox6().SelectedIndex + 1
-                    _operationCode = 46
+                    _ghostAction = 46
                     ' Records which group is being edited, along with operation code 46.
                     _counter6 = h
                     ' The edit window title is the string-table text followed by the group number.

@@ -779,7 +779,7 @@ Partial Public NotInheritable Class ProbPlotFrm
     Private _labelTexts1() As String
     Private _buttonTexts() As String
     Private _itemCount As Integer
-    Private _operationCode As Integer
+    Private _ghostAction As Integer
     Friend _plotIndex As Integer
     Friend _xAxisParms As Reporting.LegendStructures.AxisParmsType
     Friend _yAxisParms As Reporting.LegendStructures.AxisParmsType

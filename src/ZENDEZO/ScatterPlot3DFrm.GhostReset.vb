@@ -3,7 +3,7 @@ Partial Class ScatterPlot3DFrm
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Puts back the saved setting of the chart element chosen by ActiveItemId, then redraws. Each
+    ''' Puts back the saved setting of the chart element chosen by _ghostAction, then redraws. Each
     ''' id reads one saved field: text from _textLineStructure, ticks from _tickmarkStructure, lines
     ''' from _lineGroupsStructure or _lineAddEndsType, fills from _fillGroupsStructure, and colours
     ''' from _intValue5. The matching field must hold a value for the same element before this runs.
@@ -16,7 +16,7 @@ Partial Class ScatterPlot3DFrm
         ' Some elements can be reached by two ids, for example 1 and 101 both restore Title1(3),
         ' and 10 and 113 both restore Axis(0).Ref.Label. A change to one id's target has to be
         ' made to its twin as well.
-        Select Case ActiveItemId
+        Select Case _ghostAction
             'Text
             Case 1
                 Plot.Labs.Title1(3) = _textLineStructure.Clone()

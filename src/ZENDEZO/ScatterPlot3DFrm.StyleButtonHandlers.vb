@@ -45,25 +45,25 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
         RedrawChart(False)
     End Sub
     ''' <summary>
-    ''' ActiveItemId is set before the editor opens. Each target has its own value.
+    ''' _ghostAction is set before the editor opens. Each target has its own value.
     ''' </summary>
     Private Sub OnFillTargetSelected(sender As Object, e As EventArgs)
         Dim CD As RenlevoControls.SplitButton = CType(sender, RenlevoControls.SplitButton)
         Select Case CD.Name
-            Case SplitButtonB.Name : ActiveItemId = 43 : PlotRenderer3.EditColor(SplitButtonB, Plot.Legend.Fill.SolidColor, CInt(_formType))
-            Case SplitButton032.Name : ActiveItemId = 44 : PlotRenderer3.EditColor(SplitButton032, Plot.PlotData.BackgroundFill.SolidColor, CInt(_formType))
-            Case SplitButton012.Name : ActiveItemId = 45 : PlotRenderer3.EditColor(SplitButton012, Plot.PlotData.InteriorFill.SolidColor, CInt(_formType))
-            Case SplitButton22.Name : ActiveItemId = 50 : PlotRenderer3.EditColor(SplitButton22, Plot.Line45Fill.SolidColor, CInt(_formType))
-            Case SplitButton106.Name : ActiveItemId = 70 : PlotRenderer3.EditColor(SplitButton106, Plot.Wall(0).FillFormat.Fill.SolidColor, CInt(_formType))
-            Case SplitButton90.Name : ActiveItemId = 71 : PlotRenderer3.EditColor(SplitButton90, Plot.Wall(1).FillFormat.Fill.SolidColor, CInt(_formType))
-            Case SplitButton66.Name : ActiveItemId = 72 : PlotRenderer3.EditColor(SplitButton66, Plot.Wall(2).FillFormat.Fill.SolidColor, CInt(_formType))
-            Case SplitButton50.Name : ActiveItemId = 73 : PlotRenderer3.EditColor(SplitButton50, Plot.Wall(3).FillFormat.Fill.SolidColor, CInt(_formType))
-            Case SplitButton222.Name : ActiveItemId = 74 : PlotRenderer3.EditColor(SplitButton222, Plot.Wall(4).FillFormat.Fill.SolidColor, CInt(_formType))
-            Case SplitButton38.Name : ActiveItemId = 75 : PlotRenderer3.EditColor(SplitButton38, Plot.Wall(5).FillFormat.Fill.SolidColor, CInt(_formType))
-            Case SplitButton662.Name : ActiveItemId = 76 : PlotRenderer3.EditColor(SplitButton662, Plot.CustomLightColor.SolidColor, CInt(_formType))
-            Case SplitButton78.Name : ActiveItemId = 77 : PlotRenderer3.EditColor(SplitButton78, Plot.FillStrip(0).FillFormat.Fill.SolidColor, CInt(_formType))
-            Case SplitButton100.Name : ActiveItemId = 78 : PlotRenderer3.EditColor(SplitButton100, Plot.FillStrip(1).FillFormat.Fill.SolidColor, CInt(_formType))
-            Case SplitButton92.Name : ActiveItemId = 79 : PlotRenderer3.EditColor(SplitButton92, Plot.FillStrip(2).FillFormat.Fill.SolidColor, CInt(_formType))
+            Case SplitButtonB.Name : _ghostAction = 43 : PlotRenderer3.EditColor(SplitButtonB, Plot.Legend.Fill.SolidColor, CInt(_formType))
+            Case SplitButton032.Name : _ghostAction = 44 : PlotRenderer3.EditColor(SplitButton032, Plot.PlotData.BackgroundFill.SolidColor, CInt(_formType))
+            Case SplitButton012.Name : _ghostAction = 45 : PlotRenderer3.EditColor(SplitButton012, Plot.PlotData.InteriorFill.SolidColor, CInt(_formType))
+            Case SplitButton22.Name : _ghostAction = 50 : PlotRenderer3.EditColor(SplitButton22, Plot.Line45Fill.SolidColor, CInt(_formType))
+            Case SplitButton106.Name : _ghostAction = 70 : PlotRenderer3.EditColor(SplitButton106, Plot.Wall(0).FillFormat.Fill.SolidColor, CInt(_formType))
+            Case SplitButton90.Name : _ghostAction = 71 : PlotRenderer3.EditColor(SplitButton90, Plot.Wall(1).FillFormat.Fill.SolidColor, CInt(_formType))
+            Case SplitButton66.Name : _ghostAction = 72 : PlotRenderer3.EditColor(SplitButton66, Plot.Wall(2).FillFormat.Fill.SolidColor, CInt(_formType))
+            Case SplitButton50.Name : _ghostAction = 73 : PlotRenderer3.EditColor(SplitButton50, Plot.Wall(3).FillFormat.Fill.SolidColor, CInt(_formType))
+            Case SplitButton222.Name : _ghostAction = 74 : PlotRenderer3.EditColor(SplitButton222, Plot.Wall(4).FillFormat.Fill.SolidColor, CInt(_formType))
+            Case SplitButton38.Name : _ghostAction = 75 : PlotRenderer3.EditColor(SplitButton38, Plot.Wall(5).FillFormat.Fill.SolidColor, CInt(_formType))
+            Case SplitButton662.Name : _ghostAction = 76 : PlotRenderer3.EditColor(SplitButton662, Plot.CustomLightColor.SolidColor, CInt(_formType))
+            Case SplitButton78.Name : _ghostAction = 77 : PlotRenderer3.EditColor(SplitButton78, Plot.FillStrip(0).FillFormat.Fill.SolidColor, CInt(_formType))
+            Case SplitButton100.Name : _ghostAction = 78 : PlotRenderer3.EditColor(SplitButton100, Plot.FillStrip(1).FillFormat.Fill.SolidColor, CInt(_formType))
+            Case SplitButton92.Name : _ghostAction = 79 : PlotRenderer3.EditColor(SplitButton92, Plot.FillStrip(2).FillFormat.Fill.SolidColor, CInt(_formType))
         End Select
         RedrawChart(False)
     End Sub
@@ -89,7 +89,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
         Select Case CD.Name
             Case SplitButton2.Name : Index = CheckedListBoxNc6.SelectedIndex + 1
                 ' Remembers which group is open in the symbol editor.
-                ActiveItemId = 46 : _intValue7 = Index
+                _ghostAction = 46 : _intValue7 = Index
                 PlotRenderer3.EditSymbol(Plot.ExtraSymbols.Group(Index), StringTable.ReadString(56079) + Index.ToString, CInt(_formType))
                 PlotFormFactory.DrawSymbolImage(3, Plot.ExtraSymbols.Group(Index), SplitButton2.Image)
         End Select

@@ -1077,7 +1077,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
     ''' Starts at 0, and 0 is also a valid index into a zero-based array or list. A zero here on its
     ''' own does not show that nothing has been set. The same applies to ItemCount below.
     ''' </summary>
-    Dim ActiveItemId As Integer
+    Dim _ghostAction As Integer
 
     ''' <summary>
     ''' Friend, so any code in the assembly can read or change the identifier this form carries, not

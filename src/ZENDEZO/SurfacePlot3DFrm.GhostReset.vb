@@ -10,7 +10,7 @@ Partial Public Class SurfacePlot3DFrm
 
 	''' <summary>
 	''' Copies the format last applied in the separate editor into the plot part chosen by
-	''' CurrentItemId, then redraws. Each target receives the result of Clone() on the edit buffer,
+	''' _ghostAction, then redraws. Each target receives the result of Clone() on the edit buffer,
 	''' not the buffer field itself.
 	''' </summary>
 	Public Sub GhostReset()
@@ -18,7 +18,7 @@ Partial Public Class SurfacePlot3DFrm
 		' An id that matches no case changes nothing, but the plot is still redrawn below. Several
 		' ids share a target: 101-108 set the same titles as 1-8, and 109-120 repeat the axis,
 		' reference and legend labels of 9-18, 34 and 60.
-		Select Case CurrentItemId
+		Select Case _ghostAction
 			' Ids 1 to 8 alternate Title1 and Title2, with slot indexes in the order 3, 2, 0, 1.
 			Case 1
 				SurfacePlot.Labs.Title1(3) = CType(_textLine.Clone(), LegendStructures.TextLineStructure)

@@ -23,233 +23,233 @@ Partial Public Class SurfacePlot3DFrm
       ' Cases are matched by Name and Select Case takes the first match, so two buttons with the
       ' same Name would both run the earlier case.
       Select Case ObName
-         ' Each editor case sets its own CurrentItemId before opening the editor: 101-120 for
+         ' Each editor case sets its own _ghostAction before opening the editor: 101-120 for
          ' layout editors, 1-60 for text lines, 201-234 for tick marks and number formats, and 321
          ' for comments.
          Case Button4.Name
-            CurrentItemId = 101
+            _ghostAction = 101
             AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank0, 0, StringTable.ReadString(47473), SurfacePlot.Labs.Title1(3), FormType)
          Case Button6.Name
-            CurrentItemId = 102
+            _ghostAction = 102
             AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank0, 0, StringTable.ReadString(47510), SurfacePlot.Labs.Title2(3), FormType)
          Case Button5.Name
-            CurrentItemId = 103
+            _ghostAction = 103
             AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank0, 0, StringTable.ReadString(47547), SurfacePlot.Labs.Title1(2), FormType)
          Case Button3.Name
-            CurrentItemId = 104
+            _ghostAction = 104
             AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank0, 0, StringTable.ReadString(47590), SurfacePlot.Labs.Title2(2), FormType)
 
          Case Button2.Name
-            CurrentItemId = 109
+            _ghostAction = 109
             AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank2, 2, StringTable.ReadString(344544), SurfacePlot.Axis(0).Label, FormType)
          Case Button122.Name
-            CurrentItemId = 110
+            _ghostAction = 110
             AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank2, 2, StringTable.ReadString(344595), SurfacePlot.Axis(1).Label, FormType)
          Case Button1.Name
-            CurrentItemId = 111
+            _ghostAction = 111
             AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank1, 0, StringTable.ReadString(344644), SurfacePlot.Axis(3).Label, FormType)
          Case Button103.Name
-            CurrentItemId = 112
+            _ghostAction = 112
             AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank1, 0, StringTable.ReadString(344693), SurfacePlot.Axis(2).Label, FormType)
          Case Axis4LabelButton.Name
-            CurrentItemId = 119
+            _ghostAction = 119
             AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank3, 0, StringTable.ReadString(344744), SurfacePlot.Axis(4).Label, FormType)
 
          Case Button7.Name
-            CurrentItemId = 113
+            _ghostAction = 113
             AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank5, 13, StringTable.ReadString(344795), SurfacePlot.Axis(0).Ref.Label, FormType)
          Case Button142.Name
-            CurrentItemId = 114
+            _ghostAction = 114
             AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank5, 13, StringTable.ReadString(344866), SurfacePlot.Axis(1).Ref.Label, FormType)
          Case Button16.Name
-            CurrentItemId = 115
+            _ghostAction = 115
             AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank4, 3, StringTable.ReadString(344935), SurfacePlot.Axis(3).Ref.Label, FormType)
          Case Button8.Name
-            CurrentItemId = 116
+            _ghostAction = 116
             AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank4, 3, StringTable.ReadString(345004), SurfacePlot.Axis(2).Ref.Label, FormType)
          Case Axis4RefLabelButton.Name
-            CurrentItemId = 120
+            _ghostAction = 120
             AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank6, 3, StringTable.ReadString(345075), SurfacePlot.Axis(4).Ref.Label, FormType)
 
          Case Button9.Name
-            CurrentItemId = 117
+            _ghostAction = 117
             AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank7, 3, StringTable.ReadString(48201), SurfacePlot.Legend.Label, FormType)
          Case Button34.Name
-            CurrentItemId = 118
+            _ghostAction = 118
             AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank7, 3, StringTable.ReadString(48244), SurfacePlot.Legend.Label2, FormType)
 
          Case Button03.Name
-            CurrentItemId = 1
+            _ghostAction = 1
             AxisHelper.EditTextFormat(Button03, SurfacePlot.Labs.Title1(3), StringTable.ReadString(48287), FormType)
          Case Button05.Name
-            CurrentItemId = 2
+            _ghostAction = 2
             AxisHelper.EditTextFormat(Button05, SurfacePlot.Labs.Title2(3), StringTable.ReadString(48354), FormType)
          Case Button062.Name
-            CurrentItemId = 3
+            _ghostAction = 3
             AxisHelper.EditTextFormat(Button062, SurfacePlot.Labs.Title1(2), StringTable.ReadString(48421), FormType)
          Case Button04.Name
-            CurrentItemId = 4
+            _ghostAction = 4
             AxisHelper.EditTextFormat(Button04, SurfacePlot.Labs.Title2(2), StringTable.ReadString(48494), FormType)
 
          Case Button02.Name
-            CurrentItemId = 9
+            _ghostAction = 9
             AxisHelper.EditTextFormat(Button02, SurfacePlot.Legend.Label, StringTable.ReadString(48847), FormType)
 
          Case Button36.Name
-            CurrentItemId = 34
+            _ghostAction = 34
             AxisHelper.EditTextFormat(Button36, SurfacePlot.Legend.Label2, StringTable.ReadString(48910), FormType)
 
          Case Button132.Name
-            CurrentItemId = 10
+            _ghostAction = 10
             AxisHelper.EditTextFormat(Button132, SurfacePlot.Axis(0).Ref.Label, StringTable.ReadString(345146), FormType)
          Case Button15.Name
-            CurrentItemId = 11
+            _ghostAction = 11
             AxisHelper.EditTextFormat(Button15, SurfacePlot.Axis(1).Ref.Label, StringTable.ReadString(345237), FormType)
          Case Button17.Name
-            CurrentItemId = 12
+            _ghostAction = 12
             AxisHelper.EditTextFormat(Button17, SurfacePlot.Axis(3).Ref.Label, StringTable.ReadString(345326), FormType)
          Case Button14.Name
-            CurrentItemId = 13
+            _ghostAction = 13
             AxisHelper.EditTextFormat(Button14, SurfacePlot.Axis(2).Ref.Label, StringTable.ReadString(345415), FormType)
          Case Axis4RefTextButton.Name
-            CurrentItemId = 60
+            _ghostAction = 60
             AxisHelper.EditTextFormat(Axis4RefTextButton, SurfacePlot.Axis(4).Ref.Label, StringTable.ReadString(345506), FormType)
          Case Button072.Name
-            CurrentItemId = 14
+            _ghostAction = 14
             AxisHelper.EditTextFormat(Button072, SurfacePlot.Axis(0).Label, StringTable.ReadString(345597), FormType)
          Case Button13.Name
-            CurrentItemId = 15
+            _ghostAction = 15
             AxisHelper.EditTextFormat(Button13, SurfacePlot.Axis(1).Label, StringTable.ReadString(345678), FormType)
          Case Button08.Name
-            CurrentItemId = 16
+            _ghostAction = 16
             AxisHelper.EditTextFormat(Button08, SurfacePlot.Axis(3).Label, StringTable.ReadString(345757), FormType)
          Case Button11.Name
-            CurrentItemId = 17
+            _ghostAction = 17
             AxisHelper.EditTextFormat(Button11, SurfacePlot.Axis(2).Label, StringTable.ReadString(345836), FormType)
          Case Axis4TextButton.Name
-            CurrentItemId = 18
+            _ghostAction = 18
             AxisHelper.EditTextFormat(Axis4TextButton, SurfacePlot.Axis(4).Label, StringTable.ReadString(345917), FormType)
 
          Case Button013.Name
-            CurrentItemId = 19
+            _ghostAction = 19
             AxisHelper.EditTextFormat(Button013, SurfacePlot.Legend.GroupLabels(0).TxT, StringTable.ReadString(49581), FormType)
          Case ButtonControl14.Name
-            CurrentItemId = 26
+            _ghostAction = 26
             AxisHelper.EditTextFormat(ButtonControl14, SurfacePlot.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), FormType)
          Case ButtonControl31.Name
-            CurrentItemId = 27
+            _ghostAction = 27
             ' List position n maps through _vLabIndexMap(n + 1). With nothing selected,
             ' SelectedIndex is -1, so entry 0 of the map is read.
             vTextIndex = _vLabIndexMap(CheckedListBox45.SelectedIndex + 1)
             AxisHelper.EditTextFormat(ButtonControl31, SurfacePlot.Legend.ValueLabels2(vTextIndex).TxT, StringTable.ReadString(50023) & vTextIndex.ToString() & StringTable.ReadString(49767), FormType)
          Case ButtonControl13.Name
-            CurrentItemId = 28
+            _ghostAction = 28
             ' This always edits VLab(0); the entry chosen in CheckedListBox45 is handled by
             ' ButtonControl29.
             AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank3, 3, StringTable.ReadString(50060), SurfacePlot.Legend.ValueLabels2(0).TxT, FormType)
          Case ButtonControl29.Name
-            CurrentItemId = 29
+            _ghostAction = 29
             vLayoutIndex = _vLabIndexMap(CheckedListBox45.SelectedIndex + 1)
             AxisHelper.EditLayout3D(CType(3, ChartBuilder.LabelTarget), 3, StringTable.ReadString(50023) & vLayoutIndex.ToString() & StringTable.ReadString(49740), SurfacePlot.Legend.ValueLabels2(vLayoutIndex).TxT, FormType)
 
          Case ButtonControl20.Name
-            CurrentItemId = 30
+            _ghostAction = 30
             AxisHelper.EditTextFormat(ButtonControl20, SurfacePlot.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), FormType)
          Case ButtonControl52.Name
-            CurrentItemId = 31
+            _ghostAction = 31
             sTextIndex = _sLabIndexMap(CheckedListBox44.SelectedIndex + 1)
             AxisHelper.EditTextFormat(ButtonControl52, SurfacePlot.Legend.SymbolLabels(sTextIndex).TxT, StringTable.ReadString(50216) & sTextIndex.ToString() & StringTable.ReadString(49767), FormType)
          Case ButtonControl19.Name
-            CurrentItemId = 32
+            _ghostAction = 32
             AxisHelper.EditLayout3D(ChartBuilder.LabelTarget.Rank3, 3, StringTable.ReadString(50257), SurfacePlot.Legend.SymbolLabels(0).TxT, FormType)
          Case ButtonControl50.Name
-            CurrentItemId = 33
+            _ghostAction = 33
             sLayoutIndex = _sLabIndexMap(CheckedListBox44.SelectedIndex + 1)
             AxisHelper.EditLayout3D(CType(3, ChartBuilder.LabelTarget), 3, StringTable.ReadString(50216) & sLayoutIndex.ToString() & StringTable.ReadString(49740), SurfacePlot.Legend.SymbolLabels(sLayoutIndex).TxT, FormType)
 
          Case Button51.Name
-            CurrentItemId = 39
+            _ghostAction = 39
             vTitleIndex = _vLabIndexMap(CheckedListBox45.SelectedIndex + 1)
             AxisHelper.EditTextFormat(Button51, SurfacePlot.Legend.ValueLabels2(vTitleIndex).Title, StringTable.ReadString(50526), FormType)
          Case Button50.Name
-            CurrentItemId = 40
+            _ghostAction = 40
             vTitleLayoutIndex = _vLabIndexMap(CheckedListBox45.SelectedIndex + 1)
             AxisHelper.EditLayout3D(CType(3, ChartBuilder.LabelTarget), 3, StringTable.ReadString(50619) & vTitleLayoutIndex.ToString() & StringTable.ReadString(50403), SurfacePlot.Legend.ValueLabels2(vTitleLayoutIndex).Title, FormType)
 
          Case ButtonB.Name
-            CurrentItemId = 41
+            _ghostAction = 41
             sTitleIndex = _sLabIndexMap(CheckedListBox44.SelectedIndex + 1)
             AxisHelper.EditTextFormat(Button51, SurfacePlot.Legend.SymbolLabels(sTitleIndex).Title, StringTable.ReadString(50526), FormType)
          Case ButtonA.Name
-            CurrentItemId = 42
+            _ghostAction = 42
             sTitleLayoutIndex = _sLabIndexMap(CheckedListBox44.SelectedIndex + 1)
             AxisHelper.EditLayout3D(CType(3, ChartBuilder.LabelTarget), 3, StringTable.ReadString(50216) & sTitleLayoutIndex.ToString() & StringTable.ReadString(50403), SurfacePlot.Legend.SymbolLabels(sTitleLayoutIndex).Title, FormType)
 
          Case Button112.Name
-            CurrentItemId = 201
+            _ghostAction = 201
             ' Axes 0 and 1 pass 0 as the last numeric argument, while axes 3, 2 and 4 pass 1. The
             ' combined tick mark editors below use the same 0/1 and 3/2 pairing.
             AxisHelper.EditTickmarks(0, Button112, SurfacePlot.Axis(0).Line, SurfacePlot.Axis(0).TickMajor, StringTable.ReadString(345998), 0, FormType)
          Case Button12.Name
-            CurrentItemId = 202
+            _ghostAction = 202
             AxisHelper.EditTickmarks(0, Button12, SurfacePlot.Axis(0).Line, SurfacePlot.Axis(0).TickMinor, StringTable.ReadString(346055), 0, FormType)
          Case Button19.Name
-            CurrentItemId = 203
+            _ghostAction = 203
             AxisHelper.EditTickmarks(0, Button19, SurfacePlot.Axis(1).Line, SurfacePlot.Axis(1).TickMajor, StringTable.ReadString(346112), 0, FormType)
          Case Button18.Name
-            CurrentItemId = 204
+            _ghostAction = 204
             AxisHelper.EditTickmarks(0, Button18, SurfacePlot.Axis(1).Line, SurfacePlot.Axis(1).TickMinor, StringTable.ReadString(346167), 0, FormType)
 
          Case Button10.Name
-            CurrentItemId = 205
+            _ghostAction = 205
             AxisHelper.EditTickmarks(0, Button10, SurfacePlot.Axis(3).Line, SurfacePlot.Axis(3).TickMajor, StringTable.ReadString(346222), 1, FormType)
          Case Button09.Name
-            CurrentItemId = 206
+            _ghostAction = 206
             AxisHelper.EditTickmarks(0, Button09, SurfacePlot.Axis(3).Line, SurfacePlot.Axis(3).TickMinor, StringTable.ReadString(346277), 1, FormType)
          Case Button21.Name
-            CurrentItemId = 207
+            _ghostAction = 207
             AxisHelper.EditTickmarks(0, Button21, SurfacePlot.Axis(2).Line, SurfacePlot.Axis(2).TickMajor, StringTable.ReadString(346332), 1, FormType)
          Case Button20.Name
-            CurrentItemId = 208
+            _ghostAction = 208
             AxisHelper.EditTickmarks(0, Button20, SurfacePlot.Axis(2).Line, SurfacePlot.Axis(2).TickMinor, StringTable.ReadString(346389), 1, FormType)
 
          Case Axis4MajorTickButton.Name
-            CurrentItemId = 225
+            _ghostAction = 225
             AxisHelper.EditTickmarks(0, Axis4MajorTickButton, SurfacePlot.Axis(4).Line, SurfacePlot.Axis(4).TickMajor, StringTable.ReadString(346446), 1, FormType)
          Case Axis4MinorTickButton.Name
-            CurrentItemId = 226
+            _ghostAction = 226
             AxisHelper.EditTickmarks(0, Axis4MinorTickButton, SurfacePlot.Axis(4).Line, SurfacePlot.Axis(4).TickMinor, StringTable.ReadString(346503), 1, FormType)
 
          ' Two buttons share each of these cases and open the same editor with the same
-         ' CurrentItemId. Axis 4 is passed as both axes of its pair.
+         ' _ghostAction. Axis 4 is passed as both axes of its pair.
          Case ButtonC.Name, ButtonG.Name
-            CurrentItemId = 217
+            _ghostAction = 217
             AxisHelper.EditAxisGrids(SurfacePlot.Axis(3), SurfacePlot.Axis(2), _majorTicksAxis23, _minorTicksAxis23, StringTable.ReadString(51398), FormType, False)
          Case ButtonD.Name, Button014.Name
-            CurrentItemId = 218
+            _ghostAction = 218
             AxisHelper.EditAxisGrids(SurfacePlot.Axis(0), SurfacePlot.Axis(1), _majorTicksAxis01, _minorTicksAxis01, StringTable.ReadString(51463), FormType, False)
          Case Axis4TickmarksButton.Name, Axis4TickmarksButton2.Name
-            CurrentItemId = 221
+            _ghostAction = 221
             AxisHelper.EditAxisGrids(SurfacePlot.Axis(4), SurfacePlot.Axis(4), _majorTicksAxis4, _minorTicksAxis4, StringTable.ReadString(347038), FormType, False)
 
          Case CalculateButton.Name
-            CurrentItemId = 230
+            _ghostAction = 230
             AxisHelper.EditNumberFormat(StringTable.ReadString(347103), SurfacePlot.Axis(0).Ref.Format, FormType)
          Case ClearButton.Name
-            CurrentItemId = 231
+            _ghostAction = 231
             AxisHelper.EditNumberFormat(StringTable.ReadString(347152), SurfacePlot.Axis(1).Ref.Format, FormType)
          Case PlotButton.Name
-            CurrentItemId = 232
+            _ghostAction = 232
             AxisHelper.EditNumberFormat(StringTable.ReadString(347199), SurfacePlot.Axis(3).Ref.Format, FormType)
          Case SaveButton.Name
-            CurrentItemId = 233
+            _ghostAction = 233
             AxisHelper.EditNumberFormat(StringTable.ReadString(347246), SurfacePlot.Axis(2).Ref.Format, FormType)
          Case Axis4FormatButton.Name
-            CurrentItemId = 234
+            _ghostAction = 234
             AxisHelper.EditNumberFormat(StringTable.ReadString(347295), SurfacePlot.Axis(4).Ref.Format, FormType)
 
          Case ButtonSlot3.Name
-            CurrentItemId = 321
+            _ghostAction = 321
             ' List position n edits Comments(n + 1), the same +1 offset the add and remove cases
             ' use.
             AxisHelper.EditTextFormat(ButtonSlot3, SurfacePlot.Labs.Comments(CheckedListBox48.SelectedIndex + 1), StringTable.ReadString(51897), FormType)
@@ -407,9 +407,9 @@ Partial Public Class SurfacePlot3DFrm
             ApplyDefaultControls(False)
 
          Case Else
-            ' Unmatched senders reset CurrentItemId to 0. The add, remove, reorder and reload
+            ' Unmatched senders reset _ghostAction to 0. The add, remove, reorder and reload
             ' cases above leave it unchanged.
-            CurrentItemId = 0
+            _ghostAction = 0
       End Select
 
       ' The refresh runs after every case, but only once _initialized is set.

@@ -76,7 +76,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
     End Sub
 
     ''' <summary>
-    ''' Opens the colour editor for the clicked button. CurrentItemId is set before EditColor, so it
+    ''' Opens the colour editor for the clicked button. _ghostAction is set before EditColor, so it
     ''' already holds this item's id while the editor runs.
     ''' </summary>
     Private Sub ColorButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -91,55 +91,55 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         CurButton = SB.Name
 
         If CurButton = btnLegendFill.Name Then                  'Legend Fore Color drop down
-            CurrentItemId = 43
+            _ghostAction = 43
             PlotRenderer3.EditColor(btnLegendFill, SurfacePlot.Legend.Fill.SolidColor, FormType)
 
         ElseIf CurButton = btnLegendEdge.Name Then
-            CurrentItemId = 44
+            _ghostAction = 44
             PlotRenderer3.EditColor(btnLegendEdge, SurfacePlot.PlotData.BackgroundFill.SolidColor, FormType)
 
         ElseIf CurButton = btnPlotRegionEdge.Name Then        'Form,Plot Region,Line Color drop down
-            CurrentItemId = 45
+            _ghostAction = 45
             PlotRenderer3.EditColor(btnPlotRegionEdge, SurfacePlot.PlotData.InteriorFill.SolidColor, FormType)
 
         ElseIf CurButton = btnXZWallEdge.Name Then               'Wall Line Color drop down
-            CurrentItemId = 70
+            _ghostAction = 70
             PlotRenderer3.EditColor(btnXZWallEdge, SurfacePlot.Wall(0).FillFormat.Fill.SolidColor, FormType)
 
         ElseIf CurButton = btnYZWallEdge.Name Then               'Wall Line Color drop down
-            CurrentItemId = 71
+            _ghostAction = 71
             PlotRenderer3.EditColor(btnYZWallEdge, SurfacePlot.Wall(1).FillFormat.Fill.SolidColor, FormType)
 
         ElseIf CurButton = btnXYWallEdge.Name Then               'Wall Line Color drop down
-            CurrentItemId = 72
+            _ghostAction = 72
             PlotRenderer3.EditColor(btnXYWallEdge, SurfacePlot.Wall(2).FillFormat.Fill.SolidColor, FormType)
 
         ElseIf CurButton = btnRearXZWall.Name Then               'Wall Line Color drop down
-            CurrentItemId = 73
+            _ghostAction = 73
             PlotRenderer3.EditColor(btnRearXZWall, SurfacePlot.Wall(3).FillFormat.Fill.SolidColor, FormType)
 
         ElseIf CurButton = btnRearYZWall.Name Then               'Wall Line Color drop down
-            CurrentItemId = 74
+            _ghostAction = 74
             PlotRenderer3.EditColor(btnRearYZWall, SurfacePlot.Wall(4).FillFormat.Fill.SolidColor, FormType)
 
         ElseIf CurButton = btnRearXYWall.Name Then               'Wall Line Color drop down
-            CurrentItemId = 75
+            _ghostAction = 75
             PlotRenderer3.EditColor(btnRearXYWall, SurfacePlot.Wall(5).FillFormat.Fill.SolidColor, FormType)
 
         ElseIf CurButton = btnSymbolLightColor.Name Then         'Symbol Edge, Light Symbol
-            CurrentItemId = 76
+            _ghostAction = 76
             PlotRenderer3.EditColor(btnSymbolLightColor, SurfacePlot.CustomLightColor.SolidColor, FormType)
 
         ElseIf CurButton = btnSymbolColor.Name Then              'Symbol Edge, Mixed Symbol
-            CurrentItemId = 77
+            _ghostAction = 77
             PlotRenderer3.EditColor(btnSymbolColor, SurfacePlot.FillStrip(0).FillFormat.Fill.SolidColor, FormType)
 
         ElseIf CurButton = btnSymbolDarkColor.Name Then          'Symbol Edge, Dark Symbol
-            CurrentItemId = 78
+            _ghostAction = 78
             PlotRenderer3.EditColor(btnSymbolDarkColor, SurfacePlot.FillStrip(1).FillFormat.Fill.SolidColor, FormType)
 
         ElseIf CurButton = btnSymbolBorderColor.Name Then        'Symbol Edge, Border Color
-            CurrentItemId = 79
+            _ghostAction = 79
             PlotRenderer3.EditColor(btnSymbolBorderColor, SurfacePlot.FillStrip(2).FillFormat.Fill.SolidColor, FormType)
 
         End If
@@ -193,7 +193,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
         SB = sender
 
-        CurrentItemId = 322
+        _ghostAction = 322
         PlotRenderer3.EditGradient(btnGradientStyle, SurfacePlot.GradientFill, FormType)
 
         RefreshPlot(False)
@@ -255,7 +255,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
         If CurButton = btnDataSymbols.Name Then
 
-            CurrentItemId = 47
+            _ghostAction = 47
 
             AxisHelper.ShowSymbol3DFormForButtonIndex("Data Symbols-Data Points", SB, SurfacePlot.DataSymbols, FormType)
 
@@ -266,7 +266,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
             ' Combo entry 0 maps to group 1. With no selection (-1) this addresses Group(0).
             t = cmbExtraSymbolIndex.SelectedIndex + 1
 
-            CurrentItemId = 46
+            _ghostAction = 46
             ' Recorded only for extra symbol groups. The data symbols branch leaves it unchanged.
             SelectedSeriesIndex = t
             PlotRenderer3.EditSymbol(SurfacePlot.ExtraSymbols.Group(t), "Data Symbol Group " & t.ToString, FormType)

@@ -783,7 +783,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
     ''' <summary>
     ''' Starts at 0, which is indistinguishable from an item numbered 0.
     ''' </summary>
-    Private CurrentItemId As Integer
+    Private _ghostAction As Integer
     ''' <summary>
     ''' Stored as an Integer, unlike FormType above. Moving a value between the two goes through the
     ''' enum's underlying number, and nothing checks that the number names a declared member.
