@@ -6,7 +6,7 @@ Partial Public NotInheritable Class HistogramFrm
 
    ''' <summary>
    ''' Writes the edited text of the sender box into the plot settings, then redraws. While
-   ''' _boolSetting3 is False nothing is written and no redraw starts.
+   ''' _initialized is False nothing is written and no redraw starts.
    ''' </summary>
    Private Sub OnComboBoxChanged(ByVal Sender As Object, ByVal e As System.EventArgs)
 
@@ -17,7 +17,7 @@ Partial Public NotInheritable Class HistogramFrm
       ' 2. Calls a common sub to set the new value to the Structure Data value
       '    but only if it is changed
 
-      If _boolSetting3 = False Then Exit Sub
+      If _initialized = False Then Exit Sub
 
       ' Dispatch is by control Name, so every box handled here needs a distinct Name; the first
       ' matching Case wins.
@@ -164,7 +164,7 @@ Partial Public NotInheritable Class HistogramFrm
    End Sub ' End OnComboBoxChanged
    ''' <summary>
    ''' ItemCheck fires before the item's state changes, so e.NewValue is the state to apply, not the
-   ''' list's current state. Unlike the combo handler, this has no _boolSetting3 guard.
+   ''' list's current state. Unlike the combo handler, this has no _initialized guard.
    ''' </summary>
    Private Sub CheckedItemChanged(ByVal Sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs)
       Dim i, iPos As Integer
@@ -251,7 +251,7 @@ Partial Public NotInheritable Class HistogramFrm
       ' 2. Calls a common sub to set the new value to the Structure Data value
       '    but only if it is changed
 
-      If _boolSetting3 = False Then Exit Sub
+      If _initialized = False Then Exit Sub
 
       Select Case CType(Sender, System.Windows.Forms.ComboBox).Name
 

@@ -97,11 +97,11 @@ Partial Public NotInheritable Class HistogramFrm
     End Sub
 
     Private Sub SetClampedSpinBoxValue(ByRef d As SpinBoxNC, e As Integer)
-        ' Handlers are attached only while _boolSetting3 is False, so every Set/Sync/Init helper
+        ' Handlers are attached only while _initialized is False, so every Set/Sync/Init helper
         ' here wires events on first load and only refreshes values afterwards. Calling one again
-        ' before _boolSetting3 turns True adds the handler a second time, and it then runs twice
+        ' before _initialized turns True adds the handler a second time, and it then runs twice
         ' per change.
-        If Not _boolSetting3 Then AddHandler d.ValueChanged, AddressOf NumericValueChanged
+        If Not _initialized Then AddHandler d.ValueChanged, AddressOf NumericValueChanged
         ' Out-of-range stored values are shown at the nearest bound. For example, with Minimum 1
         ' and Maximum 100, e = 250 shows 100 and e = -3 shows 1.
         If e < d.Minimum Then
@@ -114,11 +114,11 @@ Partial Public NotInheritable Class HistogramFrm
     End Sub
 
     Private Sub AttachButtonClickHandler(ByRef d As Button)
-        If Not _boolSetting3 Then AddHandler d.Click, AddressOf HandleLabelButtonClick
+        If Not _initialized Then AddHandler d.Click, AddressOf HandleLabelButtonClick
     End Sub
 
     Private Sub InitFillSplitButton(ByRef d As SplitButton, ByRef e As FillStructure)
-        If Not _boolSetting3 Then
+        If Not _initialized Then
             AddHandler d.ButtonClicked, AddressOf FillStyleButton_Click
             AddHandler d.CustomButtonClicked, AddressOf FillButtonClick
             AddHandler d.GetWindowReady, AddressOf PickColorButtonClick
@@ -130,7 +130,7 @@ Partial Public NotInheritable Class HistogramFrm
     Private Sub SyncCheckBoxPanel(ByRef d As CheckBox, ByRef e As Panel, ByRef g As Integer)
         ' The handler is attached before Checked is set. When the value differs, CheckedChanged
         ' fires during the fill.
-        If Not _boolSetting3 Then AddHandler d.CheckedChanged, AddressOf OnOptionCheckedChanged
+        If Not _initialized Then AddHandler d.CheckedChanged, AddressOf OnOptionCheckedChanged
         If g = 0 Then
             e.Enabled = False
             d.Checked = False
@@ -141,7 +141,7 @@ Partial Public NotInheritable Class HistogramFrm
     End Sub
 
     Private Sub SyncCheckBoxPanels(ByRef d As CheckBox, ByRef e As Panel, ByRef g As Panel, ByRef i As Integer)
-        If Not _boolSetting3 Then AddHandler d.CheckedChanged, AddressOf OnOptionCheckedChanged
+        If Not _initialized Then AddHandler d.CheckedChanged, AddressOf OnOptionCheckedChanged
         If i = 0 Then
             e.Enabled = False
             g.Enabled = False
@@ -154,7 +154,7 @@ Partial Public NotInheritable Class HistogramFrm
     End Sub
 
     Private Sub SyncCheckBoxState(ByRef d As CheckBox, ByRef e As Integer)
-        If Not _boolSetting3 Then AddHandler d.CheckedChanged, AddressOf OnOptionCheckedChanged
+        If Not _initialized Then AddHandler d.CheckedChanged, AddressOf OnOptionCheckedChanged
         If e = 0 Then
             d.Checked = False
         Else
@@ -163,7 +163,7 @@ Partial Public NotInheritable Class HistogramFrm
     End Sub
 
     Private Sub SyncCheckBoxPair(ByRef d As CheckBox, ByRef e As CheckBox, ByRef g As Panel, ByRef i As Integer)
-        If Not _boolSetting3 Then
+        If Not _initialized Then
             AddHandler d.CheckedChanged, AddressOf OnOptionCheckedChanged
             AddHandler e.CheckedChanged, AddressOf OnOptionCheckedChanged
         End If
@@ -171,7 +171,7 @@ Partial Public NotInheritable Class HistogramFrm
     End Sub
 
     Private Sub SyncCheckBoxPairPanels(ByRef d As CheckBox, ByRef e As CheckBox, ByRef g As Panel, ByRef i As Panel, ByRef j As Integer)
-        If Not _boolSetting3 Then
+        If Not _initialized Then
             AddHandler d.CheckedChanged, AddressOf OnOptionCheckedChanged
             AddHandler e.CheckedChanged, AddressOf OnOptionCheckedChanged
         End If
@@ -185,7 +185,7 @@ Partial Public NotInheritable Class HistogramFrm
     ''' SyncCheckBoxPanel.
     ''' </summary>
     Private Sub SyncInverseCheckBoxPanel(ByRef d As CheckBox, ByRef e As Panel, ByRef g As Integer)
-        If Not _boolSetting3 Then AddHandler d.CheckedChanged, AddressOf OnOptionCheckedChanged
+        If Not _initialized Then AddHandler d.CheckedChanged, AddressOf OnOptionCheckedChanged
         If g = 0 Then
             e.Enabled = True
             d.Checked = False
@@ -196,7 +196,7 @@ Partial Public NotInheritable Class HistogramFrm
     End Sub
 
     Private Sub SetComboBoxSelectedIndex(ByRef d As ComboBoxNC, e As String, g As Integer)
-        If Not _boolSetting3 Then
+        If Not _initialized Then
             AddHandler d.SelectedIndexChanged, AddressOf HistoType_SelectedIndexChanged
             ' The list is filled only on first load, so later calls change only the selection and
             ' keep the items from the first fill.
@@ -206,7 +206,7 @@ Partial Public NotInheritable Class HistogramFrm
     End Sub
 
     Private Sub SetComboBoxTextFromValue(ByRef d As ComboBoxNC, e As String, g As Double)
-        If Not _boolSetting3 Then
+        If Not _initialized Then
             AddHandler CType(d, Control).Leave, AddressOf BinUnitChanged
             AddHandler d.SelectedIndexChanged, AddressOf ComboSettingChanged
             ChartHelpers.FillComboFromDelimited(d, e)
@@ -217,7 +217,7 @@ Partial Public NotInheritable Class HistogramFrm
     End Sub
 
     Private Sub SetComboBoxText(ByRef d As ComboBoxNC, e As String, g As String)
-        If Not _boolSetting3 Then
+        If Not _initialized Then
             AddHandler CType(d, Control).Leave, AddressOf OnComboBoxChanged
             AddHandler CType(d, ListControl).SelectedValueChanged, AddressOf OnComboBoxChanged
         End If
@@ -228,7 +228,7 @@ Partial Public NotInheritable Class HistogramFrm
     End Sub
 
     Private Sub SetComboBoxIndexValue(ByRef d As ComboBoxNC, e As String, g As Integer)
-        If Not _boolSetting3 Then
+        If Not _initialized Then
             AddHandler d.SelectedIndexChanged, AddressOf ComboSettingChanged
         End If
         ' The list is refilled on every call, so g must index an item of the list built from e.
@@ -237,7 +237,7 @@ Partial Public NotInheritable Class HistogramFrm
     End Sub
 
     Private Sub InitLineGroupsSplitButton(ByRef d As SplitButton, ByRef e As LineGroupsStructure)
-        If Not _boolSetting3 Then
+        If Not _initialized Then
             AddHandler d.GetWindowReady, AddressOf ResetLineStyle_Click
             AddHandler d.ButtonClicked, AddressOf OnHistogramButtonClick
             AddHandler d.CustomButtonClicked, AddressOf OnSettingsButtonClick
@@ -248,7 +248,7 @@ Partial Public NotInheritable Class HistogramFrm
     Private Sub InitializeLegendRadios()
         ' Handlers are attached before a radio is checked below, so OnLegendPositionChanged
         ' already runs during the initial fill.
-        If Not _boolSetting3 Then
+        If Not _initialized Then
             AddHandler GetRadioButton16.CheckedChanged, AddressOf OnLegendPositionChanged
             AddHandler GetRadioButton15.CheckedChanged, AddressOf OnLegendPositionChanged
             AddHandler GetRadioButton14.CheckedChanged, AddressOf OnLegendPositionChanged
@@ -341,7 +341,7 @@ Partial Public NotInheritable Class HistogramFrm
     End Sub
 
     Private Sub SetRadioGroupChecked(ByRef d As RadioButtonNC, ByRef e As RadioButtonNC, ByRef g As RadioButtonNC, ByRef i As Integer)
-        If Not _boolSetting3 Then
+        If Not _initialized Then
             AddHandler d.CheckedChanged, AddressOf BinType_CheckedChanged
             AddHandler e.CheckedChanged, AddressOf BinType_CheckedChanged
             AddHandler g.CheckedChanged, AddressOf BinType_CheckedChanged
@@ -358,7 +358,7 @@ Partial Public NotInheritable Class HistogramFrm
     End Sub
 
     Private Sub SetTextBoxValue(d As Integer, ByRef e As TextBoxNC, g As String)
-        If Not _boolSetting3 Then
+        If Not _initialized Then
             ' A d of 0 saves on focus loss, and 1 saves on every edit, including the assignment
             ' below. Any other d attaches nothing.
             Select Case d
@@ -401,10 +401,10 @@ Partial Public NotInheritable Class HistogramFrm
             _histogram.HistoParameters.BinType = 1
             GetPanelOne.Enabled = True
             GetPanelThree.Enabled = False
-            ' BinCountIn is copied from GetSpinBoxFour only once _boolSetting3 is True, so the
+            ' BinCountIn is copied from GetSpinBoxFour only once _initialized is True, so the
             ' stored count is not replaced while the controls are still being filled. Abs turns a
             ' spin value of -5 into a count of 5.
-            If _boolSetting3 Then
+            If _initialized Then
                 _histogram.HistoParameters.BinCountIn = Abs(Convert.ToInt32(GetSpinBoxFour.Value))
             End If
             BinWidthLabel.Enabled = False

@@ -148,15 +148,15 @@ Partial Public NotInheritable Class HistogramFrm
 
         ImageFactory.LoadFormGeometry(Me, 957, 770, 618, 770, SplitContainer53.SplitterDistance, ImageFactory.ScaleX(404))
 
-        ' This block runs only on the first load; _boolSetting3 is set to True afterwards, and the
+        ' This block runs only on the first load; _initialized is set to True afterwards, and the
         ' splitter clamp in HandleSplitterMoved applies only from then on.
-        If Not _boolSetting3 Then
-            _intSetting24 = ImageFactory.ScaleX(605)
+        If Not _initialized Then
+            _defaultSplitterDistance = ImageFactory.ScaleX(605)
 
             'These are used to resize the panels
-            _intSetting23 = _intSetting24
+            _savedSplitterDistance = _defaultSplitterDistance
 
-            MainSplitContainer.SplitterDistance = _intSetting24
+            MainSplitContainer.SplitterDistance = _defaultSplitterDistance
             DetailSplitContainer.SplitterDistance = ImageFactory.ScaleX(117)
 
             'In case the saved parameters are in error
@@ -181,7 +181,7 @@ Partial Public NotInheritable Class HistogramFrm
         End If
 
 
-        _boolSetting3 = True
+        _initialized = True
 
         _intSetting25 = 0
 
@@ -194,7 +194,7 @@ Partial Public NotInheritable Class HistogramFrm
     Private Sub HandleLayoutRefresh(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Resize
         ' On every resize the stored splitter position is applied again, so resizing does not lose
         ' the position the user chose.
-        ChartHelpers.SetSplitPanelCollapse(_intSetting23, MainSplitContainer)
+        ChartHelpers.SetSplitPanelCollapse(_savedSplitterDistance, MainSplitContainer)
         ChartHelpers.UpdateSplitFixedPanel(SplitContainer53)
     End Sub
 
@@ -206,15 +206,15 @@ Partial Public NotInheritable Class HistogramFrm
     Private Sub HandleSplitterMoved(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.SplitterEventArgs) Handles MainSplitContainer.SplitterMoved
 
         'Don't let people cut off Category names on the left
-        If _boolSetting3 Then
-            ' The splitter can never go past _intSetting24; a larger drag is pulled back to that
+        If _initialized Then
+            ' The splitter can never go past _defaultSplitterDistance; a larger drag is pulled back to that
             ' value before it is stored.
-            If MainSplitContainer.SplitterDistance > _intSetting24 Then
-                MainSplitContainer.SplitterDistance = _intSetting24
+            If MainSplitContainer.SplitterDistance > _defaultSplitterDistance Then
+                MainSplitContainer.SplitterDistance = _defaultSplitterDistance
             End If
 
-            _intSetting23 = MainSplitContainer.SplitterDistance
-            ChartHelpers.SetSplitPanelCollapse(_intSetting23, MainSplitContainer)
+            _savedSplitterDistance = MainSplitContainer.SplitterDistance
+            ChartHelpers.SetSplitPanelCollapse(_savedSplitterDistance, MainSplitContainer)
         End If
     End Sub
 End Class

@@ -11,8 +11,8 @@ Partial Public Class HistogramFrm
 		' handed to ShiftSelectedItems.
 		Dim Dynamic_Renamed As Boolean = True
 		
-		' While _boolSetting3 is False, clicks change nothing and trigger no redraw.
-		If Not _boolSetting3 Then Exit Sub
+		' While _initialized is False, clicks change nothing and trigger no redraw.
+		If Not _initialized Then Exit Sub
 		
 		Dim i, j, m, n, o, r, x, y As Integer
 		Dim l, WhichR, NumSymb As Integer

@@ -201,7 +201,7 @@ Partial Public NotInheritable Class HistogramFrm
 
     Private Sub StartBackgroundRedraw()
 
-        If _boolSetting3 = False Then Exit Sub
+        If _initialized = False Then Exit Sub
 
         ' RunWorkerAsync throws while the worker is busy. So a run starts only when both flags are
         ' 0. Otherwise the request is recorded in _intSetting27 instead of starting a second run.

@@ -9,7 +9,7 @@ Namespace ZENDEZO
 
 			' Set up feature events.
 
-			If Not _boolSetting3 Then
+			If Not _initialized Then
 				AddHandler GetCheckedListBox2().SelectedIndexChanged, AddressOf LoadCommentSettings
 				AddHandler GetCheckedListBox12().SelectedIndexChanged, AddressOf LoadLineSettings
 				AddHandler GetCheckedListBoxControl40().SelectedIndexChanged, AddressOf LoadVertLabelSettings
@@ -94,7 +94,7 @@ Namespace ZENDEZO
 			SetTextBoxValue(0, txt, _histogram.HistoParameters.BinNumMaxStr)
 			TextBoxTwo = txt
 
-			If Not _boolSetting3 Then
+			If Not _initialized Then
 				AddHandler GetSpinBox13().ValueChanged, AddressOf Trans_ValueChanged
 			End If
 

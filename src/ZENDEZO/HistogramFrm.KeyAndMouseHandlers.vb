@@ -114,8 +114,8 @@ Partial Public NotInheritable Class HistogramFrm
     End Sub
 
     Private Sub UpdatePictureFromCheckBox(ByVal sender As Object, ByVal e As EventArgs) Handles ShowLabelsCheckBox.CheckedChanged
-        ' The picture mode changes only while _boolSetting3 is set.
-        If _boolSetting3 Then
+        ' The picture mode changes only while _initialized is set.
+        If _initialized Then
             Dim showLabels As Boolean = ShowLabelsCheckBox.Checked
             Dim picture As PictureBox = ChartPictureBox
             ChartHelpers.ApplyPictureDisplayMode(showLabels, picture, 0)

@@ -432,8 +432,8 @@ Partial Class HistogramFrm
         If e.Cancelled Then
 
         Else
-            If _boolSetting3 Then
-                ' The metafile is loaded only when _boolSetting3 is set and the form is not
+            If _initialized Then
+                ' The metafile is loaded only when _initialized is set and the form is not
                 ' minimised.
                 If Me.WindowState <> FormWindowState.Minimized Then
 

@@ -14,7 +14,7 @@ Partial Public NotInheritable Class HistogramFrm
     Private _stringArray3() As String = {"X_Data", "Y_Data"}
     Private _boolSetting2 As Boolean = False
     Private _exGroupsChanged As Integer = 0
-    Private _boolSetting3 As Boolean = False
+    Private _initialized As Boolean = False
     ''' <summary>
     ''' A bound of 4 gives five elements, all Nothing until assigned.
     ''' </summary>

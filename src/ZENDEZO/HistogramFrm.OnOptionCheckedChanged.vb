@@ -12,7 +12,7 @@ Partial Public NotInheritable Class HistogramFrm
     Private Sub OnOptionCheckedChanged(d As Object, e As EventArgs)
         'Updates the options and the user interface based upon changes in the specified checkbox.
 
-        If Not _boolSetting3 Then Exit Sub
+        If Not _initialized Then Exit Sub
 
         ' Each index below is used only inside its own case, to pick an entry of Legend.TLab or
         ' Legend.VLab.

@@ -14,8 +14,8 @@ Partial Public NotInheritable Class HistogramFrm
 	''' OnLegendPositionChanged
 	''' </summary>
 	Private Sub OnLegendPositionChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
-		' While _boolSetting3 is False, no handler here changes _histogram or starts a redraw.
-		If _boolSetting3 = False Then Return
+		' While _initialized is False, no handler here changes _histogram or starts a redraw.
+		If _initialized = False Then Return
 		' CheckedChanged fires for both the button losing and the button gaining the check. Acting
 		' only on the checked one gives one update and one redraw per choice.
 		If CType(eventSender, RadioButton).Checked Then
@@ -104,7 +104,7 @@ Partial Public NotInheritable Class HistogramFrm
 	End Sub
 
 	Private Sub BinType_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
-		If _boolSetting3 = False Then Return
+		If _initialized = False Then Return
 		If CType(eventSender, RadioButton).Checked Then
 			Select Case CType(eventSender, RadioButton).Name
 				' All three bin-type buttons make the same call, and no bin type is written to
@@ -125,7 +125,7 @@ Partial Public NotInheritable Class HistogramFrm
 	''' </summary>
 	Private Sub ComboSettingChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
 		Dim Change As Integer
-		If _boolSetting3 = False Then Return
+		If _initialized = False Then Return
 		Select Case CType(eventSender, ComboBox).Name
 			Case GetComboBoxNC1().Name
 				_histogram.Legend.VLabColorSource = GetComboBoxNC1().SelectedIndex
@@ -181,7 +181,7 @@ Partial Public NotInheritable Class HistogramFrm
 	End Sub
 
 	Private Sub HistoType_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
-		If _boolSetting3 = False Then Return
+		If _initialized = False Then Return
 		Select Case CType(eventSender, ComboBox).Name
 			Case GetComboBoxSelector().Name
 				_histogram.HistoParameters.HistoType = GetComboBoxSelector().SelectedIndex
@@ -190,7 +190,7 @@ Partial Public NotInheritable Class HistogramFrm
 	End Sub
 
 	Private Sub Trans_ValueChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
-		If _boolSetting3 = False Then Return
+		If _initialized = False Then Return
 		Select Case CType(eventSender, NumericUpDown).Name
 			Case GetSpinBox13().Name
 				' Only group 0's fill transparency is set. CInt rounds the Decimal half to even,
@@ -201,7 +201,7 @@ Partial Public NotInheritable Class HistogramFrm
 	End Sub
 
 	Private Sub TextSettingChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
-		If _boolSetting3 = False Then Return
+		If _initialized = False Then Return
 		' Setting Text from code clears Modified, so only user edits get past this check. It is
 		' reset before applying, so the next TextChanged without a new edit does nothing.
 		If CType(eventSender, TextBox).Modified Then

@@ -6,9 +6,9 @@ Partial Public NotInheritable Class HistogramFrm
     Inherits System.Windows.Forms.Form
 
     Private Sub NumericValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ' Edits are applied only while _boolSetting3 is True; otherwise value changes are ignored
+        ' Edits are applied only while _initialized is True; otherwise value changes are ignored
         ' and no redraw starts.
-        If _boolSetting3 = True Then
+        If _initialized = True Then
             ' The sender is matched by control Name, so two spin boxes sharing a name would both
             ' go to the first matching Case.
             Select Case CType(sender, SpinBoxNC).Name

@@ -730,8 +730,8 @@ Partial Public NotInheritable Class HistogramFrm
     ''' indexed collection changes.
     ''' </summary>
     Private _vLabIndexes() As Integer
-    Private _intSetting23 As Integer
-    Private _intSetting24 As Integer
+    Private _savedSplitterDistance As Integer
+    Private _defaultSplitterDistance As Integer
 
 End Class
 End Namespace

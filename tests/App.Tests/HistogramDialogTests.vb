@@ -24,10 +24,10 @@ Public Class HistogramDialogTests
             End Try
             histo.Axis(0).TickMajor.Length = 5
             histoField.SetValue(frm, histo)
-            ' Load ends by marking the dialog set up (_boolSetting3, private, reached by name); its
+            ' Load ends by marking the dialog set up (_initialized, private, reached by name); its
             ' redraw flag stays at its loading value, so the preview's background render (which stops
             ' at the same number format) is only recorded.
-            GetType(ZENDEZO.HistogramFrm).GetField("_boolSetting3", flags).SetValue(frm, True)
+            GetType(ZENDEZO.HistogramFrm).GetField("_initialized", flags).SetValue(frm, True)
 
             ' In the tick dialog the user sets the length to 12, sees it on the histogram, and cancels.
             Dim previewed As Integer = -1
