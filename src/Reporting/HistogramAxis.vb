@@ -142,7 +142,7 @@ Partial Module HistogramAxis
                 Case Else
                     Return
             End Select
-            frm._intSetting11 = 0
+            frm._ghostLinePart = 0
             frm._axisParmsFirst = firstAxis.Clone
             frm._axisParmsSecond = secondAxis.Clone
             frm._intSetting7 = setting7

@@ -14,7 +14,7 @@ Partial Module PlotFormFactory
                     ' My.Forms returns the project's default instance and creates one if none
                     ' exists. The settings therefore go to that shared form, not to a new one.
                     Dim objFrm As ZENDEZO.ParetoFrm = My.Forms.ParetoFrm
-                    objFrm._intValue5 = 0
+                    objFrm._ghostLinePart = 0
                     ' Each form is given the value returned by Clone, never the caller's
                     ' lineGroups argument itself.
                     objFrm._lineGroups = lineGroups.Clone
@@ -26,19 +26,19 @@ Partial Module PlotFormFactory
                     objFrm = Nothing
                 Case ZENDEZO.Enums._FormType.MosaicPlotFrm
                     Dim objFrm As ZENDEZO.MosaicPlotFrm = My.Forms.MosaicPlotFrm
-                    objFrm.LegendColumns = 0
+                    objFrm._ghostLinePart = 0
                     objFrm.LineGroupsData = lineGroups.Clone
                     objFrm.GhostReset()
                     objFrm = Nothing
                 Case ZENDEZO.Enums._FormType.BarChartFrm1, ZENDEZO.Enums._FormType.BarChartFrm2
                     Dim objFrm As ZENDEZO.BarChartFrm = My.Forms.BarChartFrm
-                    objFrm._barCountFirst = 0
+                    objFrm._ghostLinePart = 0
                     objFrm._lineGroupsData = lineGroups.Clone
                     objFrm.GhostReset()
                     objFrm = Nothing
                 Case ZENDEZO.Enums._FormType.BarChart3DFrm1, ZENDEZO.Enums._FormType.BarChart3DFrm2
                     Dim objFrm As ZENDEZO.BarChart3DFrm = My.Forms.BarChart3DFrm
-                    objFrm._sampleCount = 0
+                    objFrm._ghostLinePart = 0
                     objFrm._lineGroupSettings = lineGroups.Clone
                     objFrm.GhostReset()
                     objFrm = Nothing
@@ -80,7 +80,7 @@ Partial Module PlotFormFactory
                     objFrm = Nothing
                 Case ZENDEZO.Enums._FormType.DblDendroFrm, ZENDEZO.Enums._FormType.ViolinPlotFrm2
                     Dim objFrm As ZENDEZO.ViolinPlotFrm = My.Forms.ViolinPlotFrm
-                    objFrm._plotCount = 0
+                    objFrm._ghostLinePart = 0
                     objFrm.LineGroupsParms = lineGroups.Clone
                     objFrm.GhostReset()
                     objFrm = Nothing
@@ -92,7 +92,7 @@ Partial Module PlotFormFactory
                     objFrm = Nothing
                 Case ZENDEZO.Enums._FormType.HistogramFrm
                     Dim objFrm As ZENDEZO.HistogramFrm = My.Forms.HistogramFrm
-                    objFrm._intSetting11 = 0
+                    objFrm._ghostLinePart = 0
                     objFrm._lineGroupsStructure = lineGroups.Clone
                     objFrm.GhostReset()
                     objFrm = Nothing
@@ -103,13 +103,13 @@ Partial Module PlotFormFactory
                     objFrm = Nothing
                 Case ZENDEZO.Enums._FormType.ProbPlotFrm
                     Dim objFrm As ZENDEZO.ProbPlotFrm = My.Forms.ProbPlotFrm
-                    objFrm._counter5 = 0
+                    objFrm._ghostLinePart = 0
                     objFrm._lineGroups = lineGroups.Clone
                     objFrm.GhostReset()
                     objFrm = Nothing
                 Case ZENDEZO.Enums._FormType.ScatPlotFrm1
                     Dim objFrm As ZENDEZO.ScatterPlotFrm1 = My.Forms.ScatterPlotFrm1
-                    objFrm._intFieldJ = 0
+                    objFrm._ghostLinePart = 0
                     objFrm._lineGroups = lineGroups.Clone
                     objFrm.GhostReset()
                     objFrm = Nothing
@@ -121,43 +121,43 @@ Partial Module PlotFormFactory
                     objFrm = Nothing
                 Case ZENDEZO.Enums._FormType.BAPlotFrm
                     Dim objFrm As ZENDEZO.BAPlotFrm = My.Forms.BAPlotFrm
-                    objFrm._plotOrder = 0
+                    objFrm._ghostLinePart = 0
                     objFrm._lineGroups = lineGroups.Clone
                     objFrm.GhostReset()
                     objFrm = Nothing
                 Case ZENDEZO.Enums._FormType.DemingRegPlotFrm
                     Dim objFrm As ZENDEZO.DemingRegPlotFrm = My.Forms.DemingRegPlotFrm
-                    objFrm._valueE = 0
+                    objFrm._ghostLinePart = 0
                     objFrm._lineGroups = lineGroups.Clone
                     objFrm.GhostReset()
                     objFrm = Nothing
                 Case ZENDEZO.Enums._FormType.ScatterPlot3DFrm
                     Dim objFrm As ZENDEZO.ScatterPlot3DFrm = My.Forms.ScatterPlot3DFrm
-                    objFrm._intValue6 = 0
+                    objFrm._ghostLinePart = 0
                     objFrm._lineGroupsStructure = lineGroups.Clone
                     objFrm.GhostReset()
                     objFrm = Nothing
                 Case ZENDEZO.Enums._FormType.SurfacePlot3DFrm
                     Dim objFrm As ZENDEZO.SurfacePlot3DFrm = My.Forms.SurfacePlot3DFrm
-                    objFrm._numberDecimals = 0
+                    objFrm._ghostLinePart = 0
                     objFrm._lineGroups = lineGroups.Clone
                     objFrm.GhostReset()
                     objFrm = Nothing
                 Case ZENDEZO.Enums._FormType.CFPlotFrm
                     Dim objFrm As ZENDEZO.CFPlotFrm = My.Forms.CFPlotFrm
-                    objFrm._dataGroupCount = 0
+                    objFrm._ghostLinePart = 0
                     objFrm._lineGroups = lineGroups.Clone
                     objFrm.GhostReset()
                     objFrm = Nothing
                 Case ZENDEZO.Enums._FormType.PieChartFrm
                     Dim objFrm As ZENDEZO.PieChartFrm = My.Forms.PieChartFrm
-                    objFrm._sliceIndex = 0
+                    objFrm._ghostLinePart = 0
                     objFrm._lineGroupsData = lineGroups.Clone
                     objFrm.GhostReset()
                     objFrm = Nothing
                 Case ZENDEZO.Enums._FormType.RosePlotFrm
                     Dim objFrm As ZENDEZO.RosePlotFrm = My.Forms.RosePlotFrm
-                    objFrm.RosePlotMode = 0
+                    objFrm._ghostLinePart = 0
                     objFrm.LineGroups = lineGroups.Clone
                     objFrm.GhostReset()
                     objFrm = Nothing

@@ -21,14 +21,14 @@ Partial Module PlotFormFactory
             ' runs after both new values are already set.
             Case _FormType.ParetoFrm
                 With ParetoFrm
-                    ._intValue5 = 0
+                    ._ghostLinePart = 0
                     ._tickmark = CType(tickmarks.Clone(), TickmarkStructure)
                     .GhostReset()
                 End With
 
             Case _FormType.MosaicPlotFrm
                 With MosaicPlotFrm
-                    .LegendColumns = 0
+                    ._ghostLinePart = 0
                     .TickmarkData = CType(tickmarks.Clone(), TickmarkStructure)
                     .GhostReset()
                 End With
@@ -37,14 +37,14 @@ Partial Module PlotFormFactory
             ' reach the same window.
             Case _FormType.BarChartFrm1, _FormType.BarChartFrm2
                 With BarChartFrm
-                    ._barCountFirst = 0
+                    ._ghostLinePart = 0
                     ._tickmarkData = CType(tickmarks.Clone(), TickmarkStructure)
                     .GhostReset()
                 End With
 
             Case _FormType.BarChart3DFrm1, _FormType.BarChart3DFrm2
                 With BarChart3DFrm
-                    ._sampleCount = 0
+                    ._ghostLinePart = 0
                     ._tickmarkSettings = CType(tickmarks.Clone(), TickmarkStructure)
                     .GhostReset()
                 End With
@@ -69,7 +69,7 @@ Partial Module PlotFormFactory
             ' DblDendroFrm is routed to ViolinPlotFrm, while DendroFrm has its own case.
             Case _FormType.DblDendroFrm, _FormType.ViolinPlotFrm2
                 With ViolinPlotFrm
-                    ._plotCount = 0
+                    ._ghostLinePart = 0
                     .TickmarkParms = CType(tickmarks.Clone(), TickmarkStructure)
                     .GhostReset()
                 End With
@@ -83,21 +83,21 @@ Partial Module PlotFormFactory
 
             Case _FormType.HistogramFrm
                 With HistogramFrm
-                    ._intSetting11 = 0
+                    ._ghostLinePart = 0
                     ._tickmarkStructure = CType(tickmarks.Clone(), TickmarkStructure)
                     .GhostReset()
                 End With
 
             Case _FormType.ProbPlotFrm
                 With ProbPlotFrm
-                    ._counter5 = 0
+                    ._ghostLinePart = 0
                     ._tickmarks = CType(tickmarks.Clone(), TickmarkStructure)
                     .GhostReset()
                 End With
 
             Case _FormType.ScatPlotFrm1
                 With ScatterPlotFrm1
-                    ._intFieldJ = 0
+                    ._ghostLinePart = 0
                     ._tickmarkData = CType(tickmarks.Clone(), TickmarkStructure)
                     .GhostReset()
                 End With
@@ -111,49 +111,49 @@ Partial Module PlotFormFactory
 
             Case _FormType.BAPlotFrm
                 With BAPlotFrm
-                    ._plotOrder = 0
+                    ._ghostLinePart = 0
                     ._tickmarks = CType(tickmarks.Clone(), TickmarkStructure)
                     .GhostReset()
                 End With
 
             Case _FormType.DemingRegPlotFrm
                 With DemingRegPlotFrm
-                    ._valueE = 0
+                    ._ghostLinePart = 0
                     ._tickmark = CType(tickmarks.Clone(), TickmarkStructure)
                     .GhostReset()
                 End With
 
             Case _FormType.ScatterPlot3DFrm
                 With ScatterPlot3DFrm
-                    ._intValue6 = 0
+                    ._ghostLinePart = 0
                     ._tickmarkStructure = CType(tickmarks.Clone(), TickmarkStructure)
                     .GhostReset()
                 End With
 
             Case _FormType.SurfacePlot3DFrm
                 With SurfacePlot3DFrm
-                    ._numberDecimals = 0
+                    ._ghostLinePart = 0
                     ._tickmarks = CType(tickmarks.Clone(), TickmarkStructure)
                     .GhostReset()
                 End With
 
             Case _FormType.CFPlotFrm
                 With CFPlotFrm
-                    ._dataGroupCount = 0
+                    ._ghostLinePart = 0
                     ._tickmarkSettings = CType(tickmarks.Clone(), TickmarkStructure)
                     .GhostReset()
                 End With
 
             Case _FormType.PieChartFrm
                 With PieChartFrm
-                    ._sliceIndex = 0
+                    ._ghostLinePart = 0
                     ._tickmarkData = CType(tickmarks.Clone(), TickmarkStructure)
                     .GhostReset()
                 End With
 
             Case _FormType.RosePlotFrm
                 With RosePlotFrm
-                    .RosePlotMode = 0
+                    ._ghostLinePart = 0
                     .TickmarkData = CType(tickmarks.Clone(), TickmarkStructure)
                     .GhostReset()
                 End With

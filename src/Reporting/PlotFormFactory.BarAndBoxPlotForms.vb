@@ -16,7 +16,7 @@ Partial Module PlotFormFactory
             Select Case formType
                 Case ZENDEZO.Enums._FormType.ParetoFrm
                     Dim frm As ZENDEZO.ParetoFrm = AppHost.ActiveDataFactory.GetParetoFrm()
-                    frm._intValue5 = 0
+                    frm._ghostLinePart = 0
                     ' The form keeps the value returned by Clone, not the caller's settings
                     ' object. CType throws InvalidCastException if Clone returns something that is
                     ' not a BarType.
@@ -26,19 +26,19 @@ Partial Module PlotFormFactory
                     frm.GhostReset()
                 Case ZENDEZO.Enums._FormType.MosaicPlotFrm
                     Dim frm As ZENDEZO.MosaicPlotFrm = AppHost.ActiveDataFactory.GetMosaicPlotFrm()
-                    frm.LegendColumns = 0
+                    frm._ghostLinePart = 0
                     frm.BarStyle = CType(settings.Clone, LegendStructures.BarType)
                     frm.GhostReset()
                 ' Both numbered bar chart kinds update the same BarChartFrm. The 3D kinds below
                 ' likewise share one BarChart3DFrm.
                 Case ZENDEZO.Enums._FormType.BarChartFrm1, ZENDEZO.Enums._FormType.BarChartFrm2
                     Dim frm As ZENDEZO.BarChartFrm = AppHost.ActiveDataFactory.GetBarChartFrm()
-                    frm._barCountFirst = 0
+                    frm._ghostLinePart = 0
                     frm._barTypeData = CType(settings.Clone, LegendStructures.BarType)
                     frm.GhostReset()
                 Case ZENDEZO.Enums._FormType.BarChart3DFrm1, ZENDEZO.Enums._FormType.BarChart3DFrm2
                     Dim frm As ZENDEZO.BarChart3DFrm = AppHost.ActiveDataFactory.GetBarChart3DFrm()
-                    frm._sampleCount = 0
+                    frm._ghostLinePart = 0
                     frm._barSettings = CType(settings.Clone, LegendStructures.BarType)
                     frm.GhostReset()
                 Case ZENDEZO.Enums._FormType.BoxPlotFrm2, ZENDEZO.Enums._FormType.BoxPlotFrm1, ZENDEZO.Enums._FormType.DotPlotFrm1, ZENDEZO.Enums._FormType.DotPlotFrm2, ZENDEZO.Enums._FormType.PercentileFrm1, ZENDEZO.Enums._FormType.PercentileFrm2, ZENDEZO.Enums._FormType.DensityPlotFrm1, ZENDEZO.Enums._FormType.DensityPlotFrm2, ZENDEZO.Enums._FormType.ErrorBarFrm1, ZENDEZO.Enums._FormType.ErrorBarFrm2, ZENDEZO.Enums._FormType.HistogramFrm1, ZENDEZO.Enums._FormType.HistogramFrm2, ZENDEZO.Enums._FormType.ComboFrm1, ZENDEZO.Enums._FormType.ComboFrm2
@@ -48,7 +48,7 @@ Partial Module PlotFormFactory
                     frm.GhostReset()
                 Case ZENDEZO.Enums._FormType.DblDendroFrm, ZENDEZO.Enums._FormType.ViolinPlotFrm2
                     Dim frm As ZENDEZO.ViolinPlotFrm = AppHost.ActiveDataFactory.GetViolinPlotFrm()
-                    frm._plotCount = 0
+                    frm._ghostLinePart = 0
                     frm.BarParms = CType(settings.Clone, LegendStructures.BarType)
                     frm.GhostReset()
                 ' DendroFrm has its own form, while DblDendroFrm is handled in the violin plot
@@ -62,17 +62,17 @@ Partial Module PlotFormFactory
                 ' box plot branch above.
                 Case ZENDEZO.Enums._FormType.HistogramFrm
                     Dim frm As ZENDEZO.HistogramFrm = AppHost.ActiveDataFactory.GetHistogramFrm()
-                    frm._intSetting11 = 0
+                    frm._ghostLinePart = 0
                     frm._barType = CType(settings.Clone, LegendStructures.BarType)
                     frm.GhostReset()
                 Case ZENDEZO.Enums._FormType.ProbPlotFrm
                     Dim frm As ZENDEZO.ProbPlotFrm = AppHost.ActiveDataFactory.GetProbPlotFrm()
-                    frm._counter5 = 0
+                    frm._ghostLinePart = 0
                     frm._barSettings = CType(settings.Clone, LegendStructures.BarType)
                     frm.GhostReset()
                 Case ZENDEZO.Enums._FormType.ScatPlotFrm1
                     Dim frm As ZENDEZO.ScatterPlotFrm1 = AppHost.ActiveDataFactory.GetScatterPlotFrm1()
-                    frm._intFieldJ = 0
+                    frm._ghostLinePart = 0
                     frm._barData = CType(settings.Clone, LegendStructures.BarType)
                     frm.GhostReset()
                 Case ZENDEZO.Enums._FormType.ScatPlotErrorFrm
@@ -82,32 +82,32 @@ Partial Module PlotFormFactory
                     frm.GhostReset()
                 Case ZENDEZO.Enums._FormType.BAPlotFrm
                     Dim frm As ZENDEZO.BAPlotFrm = AppHost.ActiveDataFactory.GetBAPlotFrm()
-                    frm._plotOrder = 0
+                    frm._ghostLinePart = 0
                     frm._barData = CType(settings.Clone, LegendStructures.BarType)
                     frm.GhostReset()
                 Case ZENDEZO.Enums._FormType.DemingRegPlotFrm
                     Dim frm As ZENDEZO.DemingRegPlotFrm = AppHost.ActiveDataFactory.GetDemingRegPlotFrm()
-                    frm._valueE = 0
+                    frm._ghostLinePart = 0
                     frm._barData = CType(settings.Clone, LegendStructures.BarType)
                     frm.GhostReset()
                 Case ZENDEZO.Enums._FormType.ScatterPlot3DFrm
                     Dim frm As ZENDEZO.ScatterPlot3DFrm = AppHost.ActiveDataFactory.GetScatterPlot3DFrm()
-                    frm._intValue6 = 0
+                    frm._ghostLinePart = 0
                     frm._barType = CType(settings.Clone, LegendStructures.BarType)
                     frm.GhostReset()
                 Case ZENDEZO.Enums._FormType.SurfacePlot3DFrm
                     Dim frm As ZENDEZO.SurfacePlot3DFrm = AppHost.ActiveDataFactory.GetSurfacePlot3DFrm()
-                    frm._numberDecimals = 0
+                    frm._ghostLinePart = 0
                     frm._barType = CType(settings.Clone, LegendStructures.BarType)
                     frm.GhostReset()
                 Case ZENDEZO.Enums._FormType.PieChartFrm
                     Dim frm As ZENDEZO.PieChartFrm = AppHost.ActiveDataFactory.GetPieChartFrm()
-                    frm._sliceIndex = 0
+                    frm._ghostLinePart = 0
                     frm._barType = CType(settings.Clone, LegendStructures.BarType)
                     frm.GhostReset()
                 Case ZENDEZO.Enums._FormType.RosePlotFrm
                     Dim frm As ZENDEZO.RosePlotFrm = AppHost.ActiveDataFactory.GetRosePlotFrm()
-                    frm.RosePlotMode = 0
+                    frm._ghostLinePart = 0
                     frm.BarData = CType(settings.Clone, LegendStructures.BarType)
                     frm.GhostReset()
             End Select
@@ -134,22 +134,22 @@ Partial Module PlotFormFactory
                     frm.GhostReset()
                 Case ZENDEZO.Enums._FormType.DblDendroFrm, ZENDEZO.Enums._FormType.ViolinPlotFrm2
                     Dim frm As ZENDEZO.ViolinPlotFrm = AppHost.ActiveDataFactory.GetViolinPlotFrm()
-                    frm._plotCount = 0
+                    frm._ghostLinePart = 0
                     frm.BoxPlotBorder = CType(borderSettings.Clone, LegendStructures.BorderBoxPlotType)
                     frm.GhostReset()
                 Case ZENDEZO.Enums._FormType.HistogramFrm
                     Dim frm As ZENDEZO.HistogramFrm = AppHost.ActiveDataFactory.GetHistogramFrm()
-                    frm._intSetting11 = 0
+                    frm._ghostLinePart = 0
                     frm._borderBoxPlotType = CType(borderSettings.Clone, LegendStructures.BorderBoxPlotType)
                     frm.GhostReset()
                 Case ZENDEZO.Enums._FormType.ProbPlotFrm
                     Dim frm As ZENDEZO.ProbPlotFrm = AppHost.ActiveDataFactory.GetProbPlotFrm()
-                    frm._counter5 = 0
+                    frm._ghostLinePart = 0
                     frm._borderBoxPlot = CType(borderSettings.Clone, LegendStructures.BorderBoxPlotType)
                     frm.GhostReset()
                 Case ZENDEZO.Enums._FormType.ScatPlotFrm1
                     Dim frm As ZENDEZO.ScatterPlotFrm1 = AppHost.ActiveDataFactory.GetScatterPlotFrm1()
-                    frm._intFieldJ = 0
+                    frm._ghostLinePart = 0
                     frm._borderBoxPlot = CType(borderSettings.Clone, LegendStructures.BorderBoxPlotType)
                     frm.GhostReset()
                 Case ZENDEZO.Enums._FormType.ScatPlotErrorFrm
@@ -159,17 +159,17 @@ Partial Module PlotFormFactory
                     frm.GhostReset()
                 Case ZENDEZO.Enums._FormType.BAPlotFrm
                     Dim frm As ZENDEZO.BAPlotFrm = AppHost.ActiveDataFactory.GetBAPlotFrm()
-                    frm._plotOrder = 0
+                    frm._ghostLinePart = 0
                     frm._borderBoxPlot = CType(borderSettings.Clone, LegendStructures.BorderBoxPlotType)
                     frm.GhostReset()
                 Case ZENDEZO.Enums._FormType.DemingRegPlotFrm
                     Dim frm As ZENDEZO.DemingRegPlotFrm = AppHost.ActiveDataFactory.GetDemingRegPlotFrm()
-                    frm._valueE = 0
+                    frm._ghostLinePart = 0
                     frm._boxPlotBorder = CType(borderSettings.Clone, LegendStructures.BorderBoxPlotType)
                     frm.GhostReset()
                 Case ZENDEZO.Enums._FormType.CFPlotFrm
                     Dim frm As ZENDEZO.CFPlotFrm = AppHost.ActiveDataFactory.GetCFPlotFrm()
-                    frm._dataGroupCount = 0
+                    frm._ghostLinePart = 0
                     frm._boxPlotBorder = CType(borderSettings.Clone, LegendStructures.BorderBoxPlotType)
                     frm.GhostReset()
             End Select

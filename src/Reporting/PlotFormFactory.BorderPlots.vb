@@ -33,7 +33,7 @@ Partial Module PlotFormFactory
             ' window takes its border through a property rather than a field.
             Case Enums._FormType.DblDendroFrm, Enums._FormType.ViolinPlotFrm2
                 With AppContext.FormFactory.ViolinPlotFrm
-                    ._plotCount = 0
+                    ._ghostLinePart = 0
                     .DotPlotBorder = CType(BorderDotPlot.Clone(), LegendStructures.BorderDotPlotType)
                     .GhostReset()
                 End With
@@ -41,19 +41,19 @@ Partial Module PlotFormFactory
             ' versions below leave the HistogramFrm window unchanged.
             Case Enums._FormType.HistogramFrm
                 With AppContext.FormFactory.HistogramFrm
-                    ._intSetting11 = 0
+                    ._ghostLinePart = 0
                     ._borderDotPlotType = CType(BorderDotPlot.Clone(), LegendStructures.BorderDotPlotType)
                     .GhostReset()
                 End With
             Case Enums._FormType.ProbPlotFrm
                 With AppContext.FormFactory.ProbPlotFrm
-                    ._counter5 = 0
+                    ._ghostLinePart = 0
                     ._borderDotPlot = CType(BorderDotPlot.Clone(), LegendStructures.BorderDotPlotType)
                     .GhostReset()
                 End With
             Case Enums._FormType.ScatPlotFrm1
                 With AppContext.FormFactory.ScatterPlotFrm1
-                    ._intFieldJ = 0
+                    ._ghostLinePart = 0
                     ._borderDotPlot = CType(BorderDotPlot.Clone(), LegendStructures.BorderDotPlotType)
                     .GhostReset()
                 End With
@@ -65,19 +65,19 @@ Partial Module PlotFormFactory
                 End With
             Case Enums._FormType.BAPlotFrm
                 With AppContext.FormFactory.BAPlotFrm
-                    ._plotOrder = 0
+                    ._ghostLinePart = 0
                     ._borderDotPlot = CType(BorderDotPlot.Clone(), LegendStructures.BorderDotPlotType)
                     .GhostReset()
                 End With
             Case Enums._FormType.DemingRegPlotFrm
                 With AppContext.FormFactory.DemingRegPlotFrm
-                    ._valueE = 0
+                    ._ghostLinePart = 0
                     ._dotPlotBorder = CType(BorderDotPlot.Clone(), LegendStructures.BorderDotPlotType)
                     .GhostReset()
                 End With
             Case Enums._FormType.CFPlotFrm
                 With AppContext.FormFactory.CFPlotFrm
-                    ._dataGroupCount = 0
+                    ._ghostLinePart = 0
                     ._dotPlotBorder = CType(BorderDotPlot.Clone(), LegendStructures.BorderDotPlotType)
                     .GhostReset()
                 End With
@@ -98,19 +98,19 @@ Partial Module PlotFormFactory
                 End With
             Case Enums._FormType.DblDendroFrm, Enums._FormType.ViolinPlotFrm2
                 With AppContext.FormFactory.ViolinPlotFrm
-                    ._plotCount = 0
+                    ._ghostLinePart = 0
                     .TrendBorder = CType(BorderDTrace.Clone(), LegendStructures.BorderDTraceType)
                     .GhostReset()
                 End With
             Case Enums._FormType.ProbPlotFrm
                 With AppContext.FormFactory.ProbPlotFrm
-                    ._counter5 = 0
+                    ._ghostLinePart = 0
                     ._borderDTrace = CType(BorderDTrace.Clone(), LegendStructures.BorderDTraceType)
                     .GhostReset()
                 End With
             Case Enums._FormType.ScatPlotFrm1
                 With AppContext.FormFactory.ScatterPlotFrm1
-                    ._intFieldJ = 0
+                    ._ghostLinePart = 0
                     ._borderDTrace = CType(BorderDTrace.Clone(), LegendStructures.BorderDTraceType)
                     .GhostReset()
                 End With
@@ -122,19 +122,19 @@ Partial Module PlotFormFactory
                 End With
             Case Enums._FormType.BAPlotFrm
                 With AppContext.FormFactory.BAPlotFrm
-                    ._plotOrder = 0
+                    ._ghostLinePart = 0
                     ._borderDTrace = CType(BorderDTrace.Clone(), LegendStructures.BorderDTraceType)
                     .GhostReset()
                 End With
             Case Enums._FormType.DemingRegPlotFrm
                 With AppContext.FormFactory.DemingRegPlotFrm
-                    ._valueE = 0
+                    ._ghostLinePart = 0
                     ._dTraceBorder = CType(BorderDTrace.Clone(), LegendStructures.BorderDTraceType)
                     .GhostReset()
                 End With
             Case Enums._FormType.CFPlotFrm
                 With AppContext.FormFactory.CFPlotFrm
-                    ._dataGroupCount = 0
+                    ._ghostLinePart = 0
                     ._dTraceBorder = CType(BorderDTrace.Clone(), LegendStructures.BorderDTraceType)
                     .GhostReset()
                 End With
@@ -155,19 +155,19 @@ Partial Module PlotFormFactory
                 End With
             Case Enums._FormType.DblDendroFrm, Enums._FormType.ViolinPlotFrm2
                 With AppContext.FormFactory.ViolinPlotFrm
-                    ._plotCount = 0
+                    ._ghostLinePart = 0
                     .HistoBorder = CType(BorderHisto.Clone(), LegendStructures.BorderHistoType)
                     .GhostReset()
                 End With
             Case Enums._FormType.ProbPlotFrm
                 With AppContext.FormFactory.ProbPlotFrm
-                    ._counter5 = 0
+                    ._ghostLinePart = 0
                     ._borderHisto = CType(BorderHisto.Clone(), LegendStructures.BorderHistoType)
                     .GhostReset()
                 End With
             Case Enums._FormType.ScatPlotFrm1
                 With AppContext.FormFactory.ScatterPlotFrm1
-                    ._intFieldJ = 0
+                    ._ghostLinePart = 0
                     ._borderHisto = CType(BorderHisto.Clone(), LegendStructures.BorderHistoType)
                     .GhostReset()
                 End With
@@ -179,19 +179,19 @@ Partial Module PlotFormFactory
                 End With
             Case Enums._FormType.BAPlotFrm
                 With AppContext.FormFactory.BAPlotFrm
-                    ._plotOrder = 0
+                    ._ghostLinePart = 0
                     ._borderHisto = CType(BorderHisto.Clone(), LegendStructures.BorderHistoType)
                     .GhostReset()
                 End With
             Case Enums._FormType.DemingRegPlotFrm
                 With AppContext.FormFactory.DemingRegPlotFrm
-                    ._valueE = 0
+                    ._ghostLinePart = 0
                     ._histogramBorder = CType(BorderHisto.Clone(), LegendStructures.BorderHistoType)
                     .GhostReset()
                 End With
             Case Enums._FormType.CFPlotFrm
                 With AppContext.FormFactory.CFPlotFrm
-                    ._dataGroupCount = 0
+                    ._ghostLinePart = 0
                     ._histogramBorder = CType(BorderHisto.Clone(), LegendStructures.BorderHistoType)
                     .GhostReset()
                 End With

@@ -19,7 +19,7 @@ Partial Module PlotFormFactory
                     ' GhostReset, so those values are already in place when the reset runs. Keep
                     ' this order in every case.
                     Dim scatterForm As ZENDEZO.ScatterPlotFrm1 = Global.AppContext.FormFactory.GetScatterPlotFrm1()
-                    scatterForm._intFieldJ = 0
+                    scatterForm._ghostLinePart = 0
                     ' The form is given the result of Clone, not the argument itself, so the
                     ' caller's symbolGroups instance is never stored in any form here.
                     scatterForm._symbolGroups = CType(symbolGroups.Clone(), LegendStructures.SymbolGroupsStructure)
@@ -38,63 +38,63 @@ Partial Module PlotFormFactory
 
                 Case ZENDEZO.Enums._FormType.BAPlotFrm
                     Dim baForm As ZENDEZO.BAPlotFrm = Global.AppContext.FormFactory.GetBAPlotFrm()
-                    baForm._plotOrder = 0
+                    baForm._ghostLinePart = 0
                     baForm._symbolGroups = CType(symbolGroups.Clone(), LegendStructures.SymbolGroupsStructure)
                     baForm.GhostReset()
                     baForm = Nothing
 
                 Case ZENDEZO.Enums._FormType.DemingRegPlotFrm
                     Dim demingForm As ZENDEZO.DemingRegPlotFrm = Global.AppContext.FormFactory.GetDemingRegPlotFrm()
-                    demingForm._valueE = 0
+                    demingForm._ghostLinePart = 0
                     demingForm._symbolGroups = CType(symbolGroups.Clone(), LegendStructures.SymbolGroupsStructure)
                     demingForm.GhostReset()
                     demingForm = Nothing
 
                 Case ZENDEZO.Enums._FormType.ScatterPlot3DFrm
                     Dim scatter3DForm As ZENDEZO.ScatterPlot3DFrm = Global.AppContext.FormFactory.GetScatterPlot3DFrm()
-                    scatter3DForm._intValue6 = 0
+                    scatter3DForm._ghostLinePart = 0
                     scatter3DForm._symbolGroupsStructure = CType(symbolGroups.Clone(), LegendStructures.SymbolGroupsStructure)
                     scatter3DForm.GhostReset()
                     scatter3DForm = Nothing
 
                 Case ZENDEZO.Enums._FormType.SurfacePlot3DFrm
                     Dim surfaceForm As ZENDEZO.SurfacePlot3DFrm = Global.AppContext.FormFactory.GetSurfacePlot3DFrm()
-                    surfaceForm._numberDecimals = 0
+                    surfaceForm._ghostLinePart = 0
                     surfaceForm._symbolGroups = CType(symbolGroups.Clone(), LegendStructures.SymbolGroupsStructure)
                     surfaceForm.GhostReset()
                     surfaceForm = Nothing
 
                 Case ZENDEZO.Enums._FormType.CFPlotFrm
                     Dim cfForm As ZENDEZO.CFPlotFrm = Global.AppContext.FormFactory.GetCFPlotFrm()
-                    cfForm._dataGroupCount = 0
+                    cfForm._ghostLinePart = 0
                     cfForm._symbolGroups = CType(symbolGroups.Clone(), LegendStructures.SymbolGroupsStructure)
                     cfForm.GhostReset()
                     cfForm = Nothing
 
                 Case ZENDEZO.Enums._FormType.RosePlotFrm
                     Dim roseForm As ZENDEZO.RosePlotFrm = Global.AppContext.FormFactory.GetRosePlotFrm()
-                    roseForm.RosePlotMode = 0
+                    roseForm._ghostLinePart = 0
                     roseForm.SymbolGroups = CType(symbolGroups.Clone(), LegendStructures.SymbolGroupsStructure)
                     roseForm.GhostReset()
                     roseForm = Nothing
 
                 Case ZENDEZO.Enums._FormType.ProbPlotFrm
                     Dim probForm As ZENDEZO.ProbPlotFrm = Global.AppContext.FormFactory.GetProbPlotFrm()
-                    probForm._counter5 = 0
+                    probForm._ghostLinePart = 0
                     probForm._symbolGroups = CType(symbolGroups.Clone(), LegendStructures.SymbolGroupsStructure)
                     probForm.GhostReset()
                     probForm = Nothing
 
                 Case ZENDEZO.Enums._FormType.ParetoFrm
                     Dim paretoForm As ZENDEZO.ParetoFrm = Global.AppContext.FormFactory.GetParetoFrm()
-                    paretoForm._intValue5 = 0
+                    paretoForm._ghostLinePart = 0
                     paretoForm._symbolGroups = CType(symbolGroups.Clone(), LegendStructures.SymbolGroupsStructure)
                     paretoForm.GhostReset()
                     paretoForm = Nothing
 
                 Case ZENDEZO.Enums._FormType.MosaicPlotFrm
                     Dim mosaicForm As ZENDEZO.MosaicPlotFrm = Global.AppContext.FormFactory.GetMosaicPlotFrm()
-                    mosaicForm.LegendColumns = 0
+                    mosaicForm._ghostLinePart = 0
                     mosaicForm.SymbolGroupsData = CType(symbolGroups.Clone(), LegendStructures.SymbolGroupsStructure)
                     mosaicForm.GhostReset()
                     mosaicForm = Nothing
@@ -103,7 +103,7 @@ Partial Module PlotFormFactory
                 Case ZENDEZO.Enums._FormType.BarChartFrm1,
                     ZENDEZO.Enums._FormType.BarChartFrm2
                     Dim barForm As ZENDEZO.BarChartFrm = Global.AppContext.FormFactory.GetBarChartFrm()
-                    barForm._barCountFirst = 0
+                    barForm._ghostLinePart = 0
                     barForm._symbolGroupsData = CType(symbolGroups.Clone(), LegendStructures.SymbolGroupsStructure)
                     barForm.GhostReset()
                     barForm = Nothing
@@ -112,7 +112,7 @@ Partial Module PlotFormFactory
                 Case ZENDEZO.Enums._FormType.BarChart3DFrm1,
                     ZENDEZO.Enums._FormType.BarChart3DFrm2
                     Dim bar3DForm As ZENDEZO.BarChart3DFrm = Global.AppContext.FormFactory.GetBarChart3DFrm()
-                    bar3DForm._sampleCount = 0
+                    bar3DForm._ghostLinePart = 0
                     bar3DForm._symbolGroupSettings = CType(symbolGroups.Clone(), LegendStructures.SymbolGroupsStructure)
                     bar3DForm.GhostReset()
                     bar3DForm = Nothing
@@ -143,7 +143,7 @@ Partial Module PlotFormFactory
                 Case ZENDEZO.Enums._FormType.DblDendroFrm,
                     ZENDEZO.Enums._FormType.ViolinPlotFrm2
                     Dim violinForm As ZENDEZO.ViolinPlotFrm = Global.AppContext.FormFactory.GetViolinPlotFrm()
-                    violinForm._plotCount = 0
+                    violinForm._ghostLinePart = 0
                     violinForm._symbolGroups = CType(symbolGroups.Clone(), LegendStructures.SymbolGroupsStructure)
                     violinForm.GhostReset()
                     violinForm = Nothing

@@ -20,7 +20,7 @@ Namespace Reporting
                 Select Case formType
                     Case _FormType.ParetoFrm
                         With AppHost.Forms.ParetoFrm
-                            ._intValue5 = 1
+                            ._ghostLinePart = 1
                             ' Each form stores its own clone, so later edits to lineEnds or to
                             ' this form's copy do not leak between forms. Clone returns Object, so
                             ' DirectCast fails at run time if it yields anything other than
@@ -33,7 +33,7 @@ Namespace Reporting
 
                     Case _FormType.MosaicPlotFrm
                         With AppHost.Forms.MosaicPlotFrm
-                            .LegendColumns = 1
+                            ._ghostLinePart = 1
                             .LineAddEnds = DirectCast(lineEnds.Clone, LegendStructures.LineAddEndsType)
                             .GhostReset()
                         End With
@@ -41,14 +41,14 @@ Namespace Reporting
                     ' Both bar chart variants drive the same BarChartFrm instance.
                     Case _FormType.BarChartFrm1, _FormType.BarChartFrm2
                         With AppHost.Forms.BarChartFrm
-                            ._barCountFirst = 1
+                            ._ghostLinePart = 1
                             ._lineAddEnds = DirectCast(lineEnds.Clone, LegendStructures.LineAddEndsType)
                             .GhostReset()
                         End With
 
                     Case _FormType.BarChart3DFrm1, _FormType.BarChart3DFrm2
                         With AppHost.Forms.BarChart3DFrm
-                            ._sampleCount = 1
+                            ._ghostLinePart = 1
                             ._lineEndSettings = DirectCast(lineEnds.Clone, LegendStructures.LineAddEndsType)
                             .GhostReset()
                         End With
@@ -66,7 +66,7 @@ Namespace Reporting
                     ' with ViolinPlotFrm2.
                     Case _FormType.DblDendroFrm, _FormType.ViolinPlotFrm2
                         With AppHost.Forms.ViolinPlotFrm
-                            ._plotCount = 1
+                            ._ghostLinePart = 1
                             .LineAddEnds = DirectCast(lineEnds.Clone, LegendStructures.LineAddEndsType)
                             .GhostReset()
                         End With
@@ -78,19 +78,19 @@ Namespace Reporting
                         End With
                     Case _FormType.HistogramFrm
                         With AppHost.Forms.HistogramFrm
-                            ._intSetting11 = 1
+                            ._ghostLinePart = 1
                             ._lineAddEndsType = DirectCast(lineEnds.Clone, LegendStructures.LineAddEndsType)
                             .GhostReset()
                         End With
                     Case _FormType.ProbPlotFrm
                         With AppHost.Forms.ProbPlotFrm
-                            ._counter5 = 1
+                            ._ghostLinePart = 1
                             ._lineAddEnds = DirectCast(lineEnds.Clone, LegendStructures.LineAddEndsType)
                             .GhostReset()
                         End With
                     Case _FormType.ScatPlotFrm1
                         With AppHost.Forms.ScatterPlotFrm1
-                            ._intFieldJ = 1
+                            ._ghostLinePart = 1
                             ._lineAddEnds = DirectCast(lineEnds.Clone, LegendStructures.LineAddEndsType)
                             .GhostReset()
                         End With
@@ -102,31 +102,31 @@ Namespace Reporting
                         End With
                     Case _FormType.BAPlotFrm
                         With AppHost.Forms.BAPlotFrm
-                            ._plotOrder = 1
+                            ._ghostLinePart = 1
                             ._lineAddEnds = DirectCast(lineEnds.Clone, LegendStructures.LineAddEndsType)
                             .GhostReset()
                         End With
                     Case _FormType.DemingRegPlotFrm
                         With AppHost.Forms.DemingRegPlotFrm
-                            ._valueE = 1
+                            ._ghostLinePart = 1
                             ._lineAddEnds = DirectCast(lineEnds.Clone, LegendStructures.LineAddEndsType)
                             .GhostReset()
                         End With
                     Case _FormType.CFPlotFrm
                         With AppHost.Forms.CFPlotFrm
-                            ._dataGroupCount = 1
+                            ._ghostLinePart = 1
                             ._lineAddEnds = DirectCast(lineEnds.Clone, LegendStructures.LineAddEndsType)
                             .GhostReset()
                         End With
                     Case _FormType.PieChartFrm
                         With AppHost.Forms.PieChartFrm
-                            ._sliceIndex = 1
+                            ._ghostLinePart = 1
                             ._lineAddEnds = DirectCast(lineEnds.Clone, LegendStructures.LineAddEndsType)
                             .GhostReset()
                         End With
                     Case _FormType.RosePlotFrm
                         With AppHost.Forms.RosePlotFrm
-                            .RosePlotMode = 1
+                            ._ghostLinePart = 1
                             .LineAddEnds = DirectCast(lineEnds.Clone, LegendStructures.LineAddEndsType)
                             .GhostReset()
                         End With

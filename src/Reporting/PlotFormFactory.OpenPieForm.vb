@@ -16,26 +16,26 @@ Friend Module PlotFormFactory
             Select Case formType
                 Case Enums._FormType.ParetoFrm
                     With AppHost.ActiveDataFactory.GetParetoFrm()
-                        ._intValue5 = 0
+                        ._ghostLinePart = 0
                         ._textLine = textLine.Clone()
                         .GhostReset()
                     End With
                 Case Enums._FormType.MosaicPlotFrm
                     With AppHost.ActiveDataFactory.GetMosaicPlotFrm()
-                        .LegendColumns = 0
+                        ._ghostLinePart = 0
                         .TextLineData = textLine.Clone()
                         .GhostReset()
                     End With
                 ' Both bar-chart types share one window. The 3D pair below does the same.
                 Case Enums._FormType.BarChartFrm1, Enums._FormType.BarChartFrm2
                     With AppHost.ActiveDataFactory.GetBarChartFrm()
-                        ._barCountFirst = 0
+                        ._ghostLinePart = 0
                         ._textLineData = textLine.Clone()
                         .GhostReset()
                     End With
                 Case Enums._FormType.BarChart3DFrm1, Enums._FormType.BarChart3DFrm2
                     With AppHost.ActiveDataFactory.GetBarChart3DFrm()
-                        ._sampleCount = 0
+                        ._ghostLinePart = 0
                         ._textLineSettings = textLine.Clone()
                         .GhostReset()
                     End With
@@ -52,7 +52,7 @@ Friend Module PlotFormFactory
                 ' uses.
                 Case Enums._FormType.DblDendroFrm, Enums._FormType.ViolinPlotFrm2
                     With AppHost.ActiveDataFactory.GetViolinPlotFrm()
-                        ._plotCount = 0
+                        ._ghostLinePart = 0
                         .TextLineParms = textLine.Clone()
                         .GhostReset()
                     End With
@@ -64,19 +64,19 @@ Friend Module PlotFormFactory
                     End With
                 Case Enums._FormType.HistogramFrm
                     With AppHost.ActiveDataFactory.GetHistogramFrm()
-                        ._intSetting11 = 0
+                        ._ghostLinePart = 0
                         ._textLineStructure = textLine.Clone()
                         .GhostReset()
                     End With
                 Case Enums._FormType.ProbPlotFrm
                     With AppHost.ActiveDataFactory.GetProbPlotFrm()
-                        ._counter5 = 0
+                        ._ghostLinePart = 0
                         ._textLines = textLine.Clone()
                         .GhostReset()
                     End With
                 Case Enums._FormType.ScatPlotFrm1
                     With AppHost.ActiveDataFactory.GetScatterPlotFrm1()
-                        ._intFieldJ = 0
+                        ._ghostLinePart = 0
                         ._textLineData = textLine.Clone()
                         .GhostReset()
                     End With
@@ -88,31 +88,31 @@ Friend Module PlotFormFactory
                     End With
                 Case Enums._FormType.BAPlotFrm
                     With AppHost.ActiveDataFactory.GetBAPlotFrm()
-                        ._plotOrder = 0
+                        ._ghostLinePart = 0
                         ._textLine = textLine.Clone()
                         .GhostReset()
                     End With
                 Case Enums._FormType.DemingRegPlotFrm
                     With AppHost.ActiveDataFactory.GetDemingRegPlotFrm()
-                        ._valueE = 0
+                        ._ghostLinePart = 0
                         ._textLine = textLine.Clone()
                         .GhostReset()
                     End With
                 Case Enums._FormType.ScatterPlot3DFrm
                     With AppHost.ActiveDataFactory.GetScatterPlot3DFrm()
-                        ._intValue6 = 0
+                        ._ghostLinePart = 0
                         ._textLineStructure = textLine.Clone()
                         .GhostReset()
                     End With
                 Case Enums._FormType.SurfacePlot3DFrm
                     With AppHost.ActiveDataFactory.GetSurfacePlot3DFrm()
-                        ._numberDecimals = 0
+                        ._ghostLinePart = 0
                         ._textLine = textLine.Clone()
                         .GhostReset()
                     End With
                 Case Enums._FormType.CFPlotFrm
                     With AppHost.ActiveDataFactory.GetCFPlotFrm()
-                        ._dataGroupCount = 0
+                        ._ghostLinePart = 0
                         ._textLines = textLine.Clone()
                         .GhostReset()
                     End With
@@ -120,13 +120,13 @@ Friend Module PlotFormFactory
                 ' fills the separate _textPieLineData from a TextPieLineStructure.
                 Case Enums._FormType.PieChartFrm
                     With AppHost.ActiveDataFactory.GetPieChartFrm()
-                        ._sliceIndex = 0
+                        ._ghostLinePart = 0
                         ._textLineData = textLine.Clone()
                         .GhostReset()
                     End With
                 Case Enums._FormType.RosePlotFrm
                     With AppHost.ActiveDataFactory.GetRosePlotFrm()
-                        .RosePlotMode = 0
+                        ._ghostLinePart = 0
                         .TextLineData = textLine.Clone()
                         .GhostReset()
                     End With
@@ -165,7 +165,7 @@ Friend Module PlotFormFactory
                     With AppHost.ActiveDataFactory.GetPieChartFrm()
                         ' _sliceIndex is zeroed here too, as in the pie case of CreateForm, so
                         ' both paths leave the pie window at the same index before refreshing.
-                        ._sliceIndex = 0
+                        ._ghostLinePart = 0
                         ._textPieLineData = textLine.Clone()
                         .GhostReset()
                     End With

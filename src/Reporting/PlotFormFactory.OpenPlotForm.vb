@@ -14,7 +14,7 @@ Partial Module PlotFormFactory
                 ' In every case the field and settings are assigned before the refresh call, so
                 ' that call runs with both in place.
                 With AppHost.Forms.ParetoFrm
-                    ._intValue5 = 0
+                    ._ghostLinePart = 0
                     ' The form gets the result of g.Clone() rather than g itself, cast back to
                     ' MetaType.
                     ._meta = CType(g.Clone(), LegendStructures.MetaType)
@@ -22,7 +22,7 @@ Partial Module PlotFormFactory
                 End With
             Case _FormType.MosaicPlotFrm
                 With AppHost.Forms.MosaicPlotFrm
-                    .LegendColumns = 0
+                    ._ghostLinePart = 0
                     .MetaInfo = CType(g.Clone(), LegendStructures.MetaType)
                     .GhostReset()
                 End With
@@ -30,7 +30,7 @@ Partial Module PlotFormFactory
             ' replaces the other's settings.
             Case _FormType.BarChartFrm1, _FormType.BarChartFrm2
                 With AppHost.Forms.BarChartFrm
-                    ._barCountFirst = 0
+                    ._ghostLinePart = 0
                     ._metaData = CType(g.Clone(), LegendStructures.MetaType)
                     .GhostReset()
                 End With
@@ -44,7 +44,7 @@ Partial Module PlotFormFactory
                 End With
             Case _FormType.DblDendroFrm, _FormType.ViolinPlotFrm2
                 With AppHost.Forms.ViolinPlotFrm
-                    ._plotCount = 0
+                    ._ghostLinePart = 0
                     ._metaParms = CType(g.Clone(), LegendStructures.MetaType)
                     .GhostReset()
                 End With
@@ -56,19 +56,19 @@ Partial Module PlotFormFactory
                 End With
             Case _FormType.HistogramFrm
                 With AppHost.Forms.HistogramFrm
-                    ._intSetting11 = 0
+                    ._ghostLinePart = 0
                     ._metaType = CType(g.Clone(), LegendStructures.MetaType)
                     .GhostReset()
                 End With
             Case _FormType.ProbPlotFrm
                 With AppHost.Forms.ProbPlotFrm
-                    ._counter5 = 0
+                    ._ghostLinePart = 0
                     ._metaSettings = CType(g.Clone(), LegendStructures.MetaType)
                     .GhostReset()
                 End With
             Case _FormType.ScatPlotFrm1
                 With AppHost.Forms.ScatterPlotFrm1
-                    ._intFieldJ = 0
+                    ._ghostLinePart = 0
                     ._metaData = CType(g.Clone(), LegendStructures.MetaType)
                     .GhostReset()
                 End With
@@ -80,31 +80,31 @@ Partial Module PlotFormFactory
                 End With
             Case _FormType.BAPlotFrm
                 With AppHost.Forms.BAPlotFrm
-                    ._plotOrder = 0
+                    ._ghostLinePart = 0
                     ._metaInfo = CType(g.Clone(), LegendStructures.MetaType)
                     .GhostReset()
                 End With
             Case _FormType.DemingRegPlotFrm
                 With AppHost.Forms.DemingRegPlotFrm
-                    ._valueE = 0
+                    ._ghostLinePart = 0
                     ._plotMeta = CType(g.Clone(), LegendStructures.MetaType)
                     .GhostReset()
                 End With
             Case _FormType.CFPlotFrm
                 With AppHost.Forms.CFPlotFrm
-                    ._dataGroupCount = 0
+                    ._ghostLinePart = 0
                     ._metaSettings = CType(g.Clone(), LegendStructures.MetaType)
                     .GhostReset()
                 End With
             Case _FormType.PieChartFrm
                 With AppHost.Forms.PieChartFrm
-                    ._sliceIndex = 0
+                    ._ghostLinePart = 0
                     ._metaType = CType(g.Clone(), LegendStructures.MetaType)
                     .GhostReset()
                 End With
             Case _FormType.RosePlotFrm
                 With AppHost.Forms.RosePlotFrm
-                    .RosePlotMode = 0
+                    ._ghostLinePart = 0
                     .MetaData = CType(g.Clone(), LegendStructures.MetaType)
                     .GhostReset()
                 End With

@@ -13,7 +13,7 @@ Partial Module PlotFormFactory
             Select Case formType
                 Case ZENDEZO.Enums._FormType.ScatPlotFrm1
                     With AppHost.Forms.ScatterPlotFrm1()
-                        ._intFieldJ = 0
+                        ._ghostLinePart = 0
                         ' Each window is handed fillGroups.Clone() rather than the caller's
                         ' object. In every branch, the field is zeroed and the settings are
                         ' assigned before the redraw call, so the redraw uses the new values.
@@ -30,50 +30,50 @@ Partial Module PlotFormFactory
                     End With
                 Case ZENDEZO.Enums._FormType.BAPlotFrm
                     With AppHost.Forms.BAPlotFrm()
-                        ._plotOrder = 0
+                        ._ghostLinePart = 0
                         ._fillGroups = fillGroups.Clone()
                         .GhostReset()
                     End With
                 Case ZENDEZO.Enums._FormType.DemingRegPlotFrm
                     With AppHost.Forms.DemingRegPlotFrm()
-                        ._valueE = 0
+                        ._ghostLinePart = 0
                         ._fillGroups = fillGroups.Clone()
                         .GhostReset()
                     End With
                 Case ZENDEZO.Enums._FormType.ScatterPlot3DFrm
                     With AppHost.Forms.ScatterPlot3DFrm()
-                        ._intValue6 = 0
+                        ._ghostLinePart = 0
                         ._fillGroupsStructure = fillGroups.Clone()
                         .GhostReset()
                     End With
                 Case ZENDEZO.Enums._FormType.SurfacePlot3DFrm
                     With AppHost.Forms.SurfacePlot3DFrm()
-                        ._numberDecimals = 0
+                        ._ghostLinePart = 0
                         ._fillGroups = fillGroups.Clone()
                         .GhostReset()
                     End With
                 Case ZENDEZO.Enums._FormType.ParetoFrm
                     With AppHost.Forms.ParetoFrm()
-                        ._intValue5 = 0
+                        ._ghostLinePart = 0
                         ._fillGroups = fillGroups.Clone()
                         .GhostReset()
                     End With
                 Case ZENDEZO.Enums._FormType.MosaicPlotFrm
                     With AppHost.Forms.MosaicPlotFrm()
-                        .LegendColumns = 0
+                        ._ghostLinePart = 0
                         .FillGroupsData = fillGroups.Clone()
                         .GhostReset()
                     End With
                 ' Both bar chart form types update the same window.
                 Case ZENDEZO.Enums._FormType.BarChartFrm1, ZENDEZO.Enums._FormType.BarChartFrm2
                     With AppHost.Forms.BarChartFrm()
-                        ._barCountFirst = 0
+                        ._ghostLinePart = 0
                         ._fillGroupsData = fillGroups.Clone()
                         .GhostReset()
                     End With
                 Case ZENDEZO.Enums._FormType.BarChart3DFrm1, ZENDEZO.Enums._FormType.BarChart3DFrm2
                     With AppHost.Forms.BarChart3DFrm()
-                        ._sampleCount = 0
+                        ._ghostLinePart = 0
                         ._fillGroupSettings = fillGroups.Clone()
                         .GhostReset()
                     End With
@@ -87,7 +87,7 @@ Partial Module PlotFormFactory
                     End With
                 Case ZENDEZO.Enums._FormType.DblDendroFrm, ZENDEZO.Enums._FormType.ViolinPlotFrm2
                     With AppHost.Forms.ViolinPlotFrm()
-                        ._plotCount = 0
+                        ._ghostLinePart = 0
                         .FillGroupsParms = fillGroups.Clone()
                         .GhostReset()
                     End With
@@ -99,13 +99,13 @@ Partial Module PlotFormFactory
                     End With
                 Case ZENDEZO.Enums._FormType.PieChartFrm
                     With AppHost.Forms.PieChartFrm()
-                        ._sliceIndex = 0
+                        ._ghostLinePart = 0
                         ._fillGroupsData = fillGroups.Clone()
                         .GhostReset()
                     End With
                 Case ZENDEZO.Enums._FormType.RosePlotFrm
                     With AppHost.Forms.RosePlotFrm()
-                        .RosePlotMode = 0
+                        ._ghostLinePart = 0
                         .FillGroups = fillGroups.Clone()
                         .GhostReset()
                     End With
@@ -135,7 +135,7 @@ Partial Module PlotFormFactory
             Select Case formType
                 Case ZENDEZO.Enums._FormType.PieChartFrm
                     With AppHost.Forms.PieChartFrm()
-                        ._sliceIndex = 0
+                        ._ghostLinePart = 0
                         ._valueGroupsData = valueGroups.Clone()
                         .GhostReset()
                     End With

@@ -18,7 +18,7 @@ Partial Module PlotFormFactory
                 Case _FormType.ParetoFrm
                     Dim frm As ParetoFrm = My.Forms.ParetoFrm
 
-                    frm._intValue5 = 0
+                    frm._ghostLinePart = 0
                     frm._intValue1 = nReportID
                     frm._intValue2 = nAnalysisNumber
                     frm._intValue3 = nProjectID
@@ -33,7 +33,7 @@ Partial Module PlotFormFactory
                 Case _FormType.MosaicPlotFrm
                     Dim frm As MosaicPlotFrm = My.Forms.MosaicPlotFrm
 
-                    frm.LegendColumns = 0
+                    frm._ghostLinePart = 0
                     frm.MarginLeft = nReportID
                     frm.MarginRight = nAnalysisNumber
                     frm.MarginTop = nProjectID
@@ -48,7 +48,7 @@ Partial Module PlotFormFactory
                 Case _FormType.BarChartFrm2, _FormType.BarChartFrm1
                     Dim frm As BarChartFrm = My.Forms.BarChartFrm
 
-                    frm._barCountFirst = 0
+                    frm._ghostLinePart = 0
                     frm._pageCountA = nReportID
                     frm._pageCountB = nAnalysisNumber
                     frm._pageCountC = nProjectID
@@ -76,7 +76,7 @@ Partial Module PlotFormFactory
                 Case _FormType.DblDendroFrm, _FormType.ViolinPlotFrm2
                     Dim frm As ViolinPlotFrm = My.Forms.ViolinPlotFrm
 
-                    frm._plotCount = 0
+                    frm._ghostLinePart = 0
                     frm._dataRowCount = nReportID
                     frm._dataColumnCount = nAnalysisNumber
                     frm._dataGroupCount = nProjectID
@@ -102,7 +102,7 @@ Partial Module PlotFormFactory
                 Case _FormType.HistogramFrm
                     Dim frm As HistogramFrm = My.Forms.HistogramFrm
 
-                    frm._intSetting11 = 0
+                    frm._ghostLinePart = 0
                     frm._intSetting7 = nReportID
                     frm._intSetting8 = nAnalysisNumber
                     frm._intSetting9 = nProjectID
@@ -114,7 +114,7 @@ Partial Module PlotFormFactory
                 Case _FormType.ProbPlotFrm
                     Dim frm As ProbPlotFrm = My.Forms.ProbPlotFrm
 
-                    frm._counter5 = 0
+                    frm._ghostLinePart = 0
                     frm._counter1 = nReportID
                     frm._counter2 = nAnalysisNumber
                     frm._counter3 = nProjectID
@@ -127,7 +127,7 @@ Partial Module PlotFormFactory
                 Case _FormType.ScatPlotFrm1
                     Dim frm As ScatterPlotFrm1 = My.Forms.ScatterPlotFrm1
 
-                    frm._intFieldJ = 0
+                    frm._ghostLinePart = 0
                     frm._intFieldF = nReportID
                     frm._intFieldG = nAnalysisNumber
                     frm._intFieldH = nProjectID
@@ -153,7 +153,7 @@ Partial Module PlotFormFactory
                 Case _FormType.BAPlotFrm
                     Dim frm As BAPlotFrm = My.Forms.BAPlotFrm
 
-                    frm._plotOrder = 0
+                    frm._ghostLinePart = 0
                     frm._plotDataCount = nReportID
                     frm._plotLineCount = nAnalysisNumber
                     frm._plotSymbolCount = nProjectID
@@ -166,7 +166,7 @@ Partial Module PlotFormFactory
                 Case _FormType.DemingRegPlotFrm
                     Dim frm As DemingRegPlotFrm = My.Forms.DemingRegPlotFrm
 
-                    frm._valueE = 0
+                    frm._ghostLinePart = 0
                     frm._valueA = nReportID
                     frm._valueB = nAnalysisNumber
                     frm._valueC = nProjectID
@@ -179,7 +179,7 @@ Partial Module PlotFormFactory
                 Case _FormType.CFPlotFrm
                     Dim frm As CFPlotFrm = My.Forms.CFPlotFrm
 
-                    frm._dataGroupCount = 0
+                    frm._ghostLinePart = 0
                     frm._barCount = nReportID
                     frm._symbolCount = nAnalysisNumber
                     frm._lineCount = nProjectID
@@ -193,7 +193,7 @@ Partial Module PlotFormFactory
                 Case _FormType.PieChartFrm
                     Dim frm As PieChartFrm = My.Forms.PieChartFrm
 
-                    frm._sliceIndex = 0
+                    frm._ghostLinePart = 0
                     frm._rowCount = nReportID
                     frm._columnCount = nAnalysisNumber
                     frm._pointCount = nProjectID
@@ -205,7 +205,7 @@ Partial Module PlotFormFactory
                 Case _FormType.RosePlotFrm
                     Dim frm As RosePlotFrm = My.Forms.RosePlotFrm
 
-                    frm.RosePlotMode = 0
+                    frm._ghostLinePart = 0
                     frm.RosePlotCount1 = nReportID
                     frm.RosePlotCount2 = nAnalysisNumber
                     frm.RosePlotCount3 = nProjectID

@@ -18,7 +18,7 @@ Partial Module PlotFormFactory
                     ' The getter is evaluated once for the With block, so the field writes and the
                     ' GhostReset call below all act on that one form instance.
                     With AppContext.FormFactory.GetParetoFrm()
-                        ._intValue5 = 0
+                        ._ghostLinePart = 0
                         ._axisParmsX = xAxisParms.Clone
                         ._axisParmsY = yAxisParms.Clone
 
@@ -29,7 +29,7 @@ Partial Module PlotFormFactory
                     End With
                 Case ZENDEZO.Enums._FormType.MosaicPlotFrm
                     With AppContext.FormFactory.GetMosaicPlotFrm()
-                        .LegendColumns = 0
+                        ._ghostLinePart = 0
                         .XAxisParms = xAxisParms.Clone
                         .YAxisParms = yAxisParms.Clone
 
@@ -39,7 +39,7 @@ Partial Module PlotFormFactory
                 ' the same form.
                 Case ZENDEZO.Enums._FormType.BarChartFrm1, ZENDEZO.Enums._FormType.BarChartFrm2
                     With AppContext.FormFactory.GetBarChartFrm()
-                        ._barCountFirst = 0
+                        ._ghostLinePart = 0
                         ._xAxisParms = xAxisParms.Clone
                         ._yAxisParms = yAxisParms.Clone
 
@@ -47,7 +47,7 @@ Partial Module PlotFormFactory
                     End With
                 Case ZENDEZO.Enums._FormType.BarChart3DFrm1, ZENDEZO.Enums._FormType.BarChart3DFrm2
                     With AppContext.FormFactory.GetBarChart3DFrm()
-                        ._sampleCount = 0
+                        ._ghostLinePart = 0
                         ._xAxisParms = xAxisParms.Clone
                         ._yAxisParms = yAxisParms.Clone
 
@@ -68,7 +68,7 @@ Partial Module PlotFormFactory
                 ' the dendrogram form used by DendroFrm.
                 Case ZENDEZO.Enums._FormType.DblDendroFrm, ZENDEZO.Enums._FormType.ViolinPlotFrm2
                     With AppContext.FormFactory.GetViolinPlotFrm()
-                        ._plotCount = 0
+                        ._ghostLinePart = 0
                         .AxisParmsX = xAxisParms.Clone
                         .AxisParmsY = yAxisParms.Clone
 
@@ -86,7 +86,7 @@ Partial Module PlotFormFactory
                 ' handled in the box plot group above.
                 Case ZENDEZO.Enums._FormType.HistogramFrm
                     With AppContext.FormFactory.GetHistogramFrm()
-                        ._intSetting11 = 0
+                        ._ghostLinePart = 0
                         ._axisParmsFirst = xAxisParms.Clone
                         ._axisParmsSecond = yAxisParms.Clone
 
@@ -94,7 +94,7 @@ Partial Module PlotFormFactory
                     End With
                 Case ZENDEZO.Enums._FormType.ProbPlotFrm
                     With AppContext.FormFactory.GetProbPlotFrm()
-                        ._counter5 = 0
+                        ._ghostLinePart = 0
                         ._xAxisParms = xAxisParms.Clone
                         ._yAxisParms = yAxisParms.Clone
 
@@ -102,7 +102,7 @@ Partial Module PlotFormFactory
                     End With
                 Case ZENDEZO.Enums._FormType.ScatPlotFrm1
                     With AppContext.FormFactory.GetScatterPlotFrm1()
-                        ._intFieldJ = 0
+                        ._ghostLinePart = 0
                         ._axisParmsX = xAxisParms.Clone
                         ._axisParmsY = yAxisParms.Clone
 
@@ -118,7 +118,7 @@ Partial Module PlotFormFactory
                     End With
                 Case ZENDEZO.Enums._FormType.BAPlotFrm
                     With AppContext.FormFactory.GetBAPlotFrm()
-                        ._plotOrder = 0
+                        ._ghostLinePart = 0
                         ._xAxisParms = xAxisParms.Clone
                         ._yAxisParms = yAxisParms.Clone
 
@@ -126,7 +126,7 @@ Partial Module PlotFormFactory
                     End With
                 Case ZENDEZO.Enums._FormType.DemingRegPlotFrm
                     With AppContext.FormFactory.GetDemingRegPlotFrm()
-                        ._valueE = 0
+                        ._ghostLinePart = 0
                         ._axisParmsX = xAxisParms.Clone
                         ._axisParmsY = yAxisParms.Clone
 
@@ -134,7 +134,7 @@ Partial Module PlotFormFactory
                     End With
                 Case ZENDEZO.Enums._FormType.ScatterPlot3DFrm
                     With AppContext.FormFactory.GetScatterPlot3DFrm()
-                        ._intValue6 = 0
+                        ._ghostLinePart = 0
                         ' The X settings go through a property here, but the Y settings go
                         ' straight to the _axisParms2 field.
                         .AxisParmsX = xAxisParms.Clone
@@ -144,7 +144,7 @@ Partial Module PlotFormFactory
                     End With
                 Case ZENDEZO.Enums._FormType.SurfacePlot3DFrm
                     With AppContext.FormFactory.GetSurfacePlot3DFrm()
-                        ._numberDecimals = 0
+                        ._ghostLinePart = 0
                         ._xAxisParms = xAxisParms.Clone
                         ._yAxisParms = yAxisParms.Clone
 
@@ -152,7 +152,7 @@ Partial Module PlotFormFactory
                     End With
                 Case ZENDEZO.Enums._FormType.CFPlotFrm
                     With AppContext.FormFactory.GetCFPlotFrm()
-                        ._dataGroupCount = 0
+                        ._ghostLinePart = 0
                         ._xAxisParams = xAxisParms.Clone
                         ._yAxisParams = yAxisParms.Clone
 
@@ -160,7 +160,7 @@ Partial Module PlotFormFactory
                     End With
                 Case ZENDEZO.Enums._FormType.PieChartFrm
                     With AppContext.FormFactory.GetPieChartFrm()
-                        ._sliceIndex = 0
+                        ._ghostLinePart = 0
                         ._axisParmsX = xAxisParms.Clone
                         ._axisParmsY = yAxisParms.Clone
 
@@ -168,7 +168,7 @@ Partial Module PlotFormFactory
                     End With
                 Case ZENDEZO.Enums._FormType.RosePlotFrm
                     With AppContext.FormFactory.GetRosePlotFrm()
-                        .RosePlotMode = 0
+                        ._ghostLinePart = 0
                         .AxisParms1 = xAxisParms.Clone
                         .AxisParms2 = yAxisParms.Clone
 

@@ -50,7 +50,7 @@ Partial Public NotInheritable Class BAPlotFrm
 			Case 17
                 _plot.Axis(3).Label = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
 			Case 18, 19
-                ' _plotOrder picks which half of a line setting to restore: 0 is the line itself,
+                ' _ghostLinePart picks which half of a line setting to restore: 0 is the line itself,
                 ' 1 is its end decorations (LineAddEnds). Any other value restores nothing in the
                 ' line branches, but the redraw still runs.
                 _plot.Legend.GroupLabels(0).TxT = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
@@ -107,7 +107,7 @@ Partial Public NotInheritable Class BAPlotFrm
 			Case 48
                 _plot.Symbols.Group(_plotCounterA) = CType(_symbol.Clone(), LegendStructures.SymbolStructure)
 			Case 49
-				Select Case _plotOrder
+				Select Case _ghostLinePart
 					Case 0
                         _plot.RegLine.Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 					Case 1
@@ -209,42 +209,42 @@ Partial Public NotInheritable Class BAPlotFrm
 			Case 233
                 _plot.Axis(3).Ref.Format = CType(_numberFormat.Clone(), LegendStructures.NumberFormatStructure)
 			Case 300
-				Select Case _plotOrder
+				Select Case _ghostLinePart
 					Case 0
                         _plot.Line45.Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 					Case 1
                         _plot.Line45.LineAddEnds = CType(_lineAddEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 301
-				Select Case _plotOrder
+				Select Case _ghostLinePart
 					Case 0
                         _plot.Axis(0).Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 					Case 1
                         _plot.Axis(0).LineAddEnds = CType(_lineAddEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 302
-				Select Case _plotOrder
+				Select Case _ghostLinePart
 					Case 0
                         _plot.Axis(1).Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 					Case 1
                         _plot.Axis(1).LineAddEnds = CType(_lineAddEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 303
-				Select Case _plotOrder
+				Select Case _ghostLinePart
 					Case 0
                         _plot.Axis(2).Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 					Case 1
                         _plot.Axis(2).LineAddEnds = CType(_lineAddEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 304
-				Select Case _plotOrder
+				Select Case _ghostLinePart
 					Case 0
                         _plot.Axis(3).Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 					Case 1
                         _plot.Axis(3).LineAddEnds = CType(_lineAddEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 305
-				Select Case _plotOrder
+				Select Case _ghostLinePart
 					Case 0
                         ' One stored line sets the major grid on both axis 0 and axis 1. Each axis
                         ' gets its own Clone() result, so the two grids are never the same object.
@@ -255,7 +255,7 @@ Partial Public NotInheritable Class BAPlotFrm
                         _plot.Axis(1).GridMajor.LineAddEnds = CType(_lineAddEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 306
-				Select Case _plotOrder
+				Select Case _ghostLinePart
 					Case 0
                         _plot.Axis(0).GridMinor.Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
                         _plot.Axis(1).GridMinor.Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
@@ -264,7 +264,7 @@ Partial Public NotInheritable Class BAPlotFrm
                         _plot.Axis(1).GridMinor.LineAddEnds = CType(_lineAddEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 307
-				Select Case _plotOrder
+				Select Case _ghostLinePart
 					Case 0
                         ' This branch covers axes 3 and 2, the counterpart of 305/306 for the
                         ' other axis pair.
@@ -275,7 +275,7 @@ Partial Public NotInheritable Class BAPlotFrm
                         _plot.Axis(2).GridMajor.LineAddEnds = CType(_lineAddEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 308
-				Select Case _plotOrder
+				Select Case _ghostLinePart
 					Case 0
                         _plot.Axis(3).GridMinor.Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
                         _plot.Axis(2).GridMinor.Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
@@ -284,7 +284,7 @@ Partial Public NotInheritable Class BAPlotFrm
                         _plot.Axis(2).GridMinor.LineAddEnds = CType(_lineAddEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 309
-				Select Case _plotOrder
+				Select Case _ghostLinePart
 					Case 0
                         ' 309 and 310 address GridLine1(1) and GridLine2(1), while 311 and 312
                         ' address index 0. The codes run in the opposite order to the indices.
@@ -293,21 +293,21 @@ Partial Public NotInheritable Class BAPlotFrm
                         _plot.GridLine1(1).LineAddEnds = CType(_lineAddEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 310
-				Select Case _plotOrder
+				Select Case _ghostLinePart
 					Case 0
                         _plot.GridLine2(1).Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 					Case 1
                         _plot.GridLine2(1).LineAddEnds = CType(_lineAddEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 311
-				Select Case _plotOrder
+				Select Case _ghostLinePart
 					Case 0
                         _plot.GridLine1(0).Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 					Case 1
                         _plot.GridLine1(0).LineAddEnds = CType(_lineAddEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 312
-				Select Case _plotOrder
+				Select Case _ghostLinePart
 					Case 0
                         _plot.GridLine2(0).Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 					Case 1
@@ -322,21 +322,21 @@ Partial Public NotInheritable Class BAPlotFrm
 			Case 316
                 _plot.BorderDotHort = CType(_borderDotPlot.Clone(), LegendStructures.BorderDotPlotType)
 			Case 317
-				Select Case _plotOrder
+				Select Case _ghostLinePart
 					Case 0
                         _plot.DataLine(0).Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 					Case 1
                         _plot.DataLine(0).LineAddEnds = CType(_lineAddEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 318
-				Select Case _plotOrder
+				Select Case _ghostLinePart
 					Case 0
                         _plot.DataLine(1).Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 					Case 1
                         _plot.DataLine(1).LineAddEnds = CType(_lineAddEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 319
-                ' The legend frame takes the whole line group. There is no _plotOrder split here,
+                ' The legend frame takes the whole line group. There is no _ghostLinePart split here,
                 ' so LineAddEnds is never involved.
                 _plot.Legend.Frame = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 			Case 320
@@ -348,14 +348,14 @@ Partial Public NotInheritable Class BAPlotFrm
                 ' Comments(N + 1).
                 _plot.Labs.Comments(GetCheckedListBox7().SelectedIndex + 1) = CType(_textLine.Clone(), LegendStructures.TextLineStructure)
 			Case 322
-				Select Case _plotOrder
+				Select Case _ghostLinePart
 					Case 0
                         _plot.DataLine(2).Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 					Case 1
                         _plot.DataLine(2).LineAddEnds = CType(_lineAddEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 323
-				Select Case _plotOrder
+				Select Case _ghostLinePart
 					Case 0
                         _plot.DataLine(3).Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 					Case 1
@@ -383,13 +383,13 @@ Partial Public NotInheritable Class BAPlotFrm
                 ' restore one at a time.
                 _plot.Symbols = CType(_symbolGroups.Clone(), LegendStructures.SymbolGroupsStructure)
 			Case 601
-                ' Unlike case 49, this writes RegLine.Line whatever _plotOrder is, and never
+                ' Unlike case 49, this writes RegLine.Line whatever _ghostLinePart is, and never
                 ' touches RegLine.LineAddEnds.
                 _plot.RegLine.Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 			Case 602
-				Select Case _plotOrder
+				Select Case _ghostLinePart
 					Case 0
-                        ' The residual line follows the same 0/1 rule on _plotOrder as the other
+                        ' The residual line follows the same 0/1 rule on _ghostLinePart as the other
                         ' two-part line branches.
                         _plot.ResidLine.Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 					Case 1
@@ -410,16 +410,16 @@ Partial Public NotInheritable Class BAPlotFrm
 			Case 609
                 _plot.ConnLine.Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 			Case 610
-				Select Case _plotOrder
+				Select Case _ghostLinePart
 					Case 0
                         ' The vertical and horizontal mean lines are separate members (610 and
-                        ' 611). Each one is restored on its own with the same _plotOrder split.
+                        ' 611). Each one is restored on its own with the same _ghostLinePart split.
                         _plot.MeanLineVert.Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 					Case 1
                         _plot.MeanLineVert.LineAddEnds = CType(_lineAddEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 611
-				Select Case _plotOrder
+				Select Case _ghostLinePart
 					Case 0
                         _plot.MeanLineHort.Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 					Case 1

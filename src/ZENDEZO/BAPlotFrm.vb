@@ -987,7 +987,7 @@ Public NotInheritable Partial Class BAPlotFrm
     ''' 0.0 / 0.0, and either value carries silently into any coordinate computed from it.
     ''' </summary>
     Friend _plotScale As Double
-    Friend _plotOrder As Integer
+    Friend _ghostLinePart As Integer
 
     Friend _borderBoxPlot As BorderBoxPlotType
     Friend _borderDotPlot As BorderDotPlotType

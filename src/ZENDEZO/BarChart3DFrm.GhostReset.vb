@@ -211,38 +211,38 @@ Partial Public NotInheritable Class BarChart3DFrm
                 Chart.Axis(1) = CType(_yAxisParms.Clone, LegendStructures.AxisParmsType)
 
             Case 301
-                ' _sampleCount picks which part of a line is restored. A value of 0 restores the
+                ' _ghostLinePart picks which part of a line is restored. A value of 0 restores the
                 ' line style and 1 restores the end decorations (arrows). Any other value restores
                 ' nothing for that id, but the chart is still redrawn.
-                Select Case _sampleCount
+                Select Case _ghostLinePart
                     Case 0
                         Chart.Axis(0).Line = CType(_lineGroupSettings.Clone, LegendStructures.LineGroupsStructure)
                     Case 1 'arrows
                         Chart.Axis(0).LineAddEnds = CType(_lineEndSettings.Clone, LegendStructures.LineAddEndsType)
                 End Select
             Case 302
-                Select Case _sampleCount
+                Select Case _ghostLinePart
                     Case 0
                         Chart.Axis(1).Line = CType(_lineGroupSettings.Clone, LegendStructures.LineGroupsStructure)
                     Case 1 'arrows
                         Chart.Axis(1).LineAddEnds = CType(_lineEndSettings.Clone, LegendStructures.LineAddEndsType)
                 End Select
             Case 303
-                Select Case _sampleCount
+                Select Case _ghostLinePart
                     Case 0
                         Chart.Axis(3).Line = CType(_lineGroupSettings.Clone, LegendStructures.LineGroupsStructure)
                     Case 1 'arrows
                         Chart.Axis(3).LineAddEnds = CType(_lineEndSettings.Clone, LegendStructures.LineAddEndsType)
                 End Select
             Case 304
-                Select Case _sampleCount
+                Select Case _ghostLinePart
                     Case 0
                         Chart.Axis(2).Line = CType(_lineGroupSettings.Clone, LegendStructures.LineGroupsStructure)
                     Case 1 'arrows
                         Chart.Axis(2).LineAddEnds = CType(_lineEndSettings.Clone, LegendStructures.LineAddEndsType)
                 End Select
             Case 305
-                Select Case _sampleCount
+                Select Case _ghostLinePart
                     Case 0
                         ' Axes 0 and 1 share one saved grid style, so both get the same settings.
                         ' Id 307 does the same for axes 2 and 3. Id 310 touches only axis 4.
@@ -253,7 +253,7 @@ Partial Public NotInheritable Class BarChart3DFrm
                         Chart.Axis(1).GridMajor.LineAddEnds = CType(_lineEndSettings.Clone, LegendStructures.LineAddEndsType)
                 End Select
             Case 306
-                Select Case _sampleCount
+                Select Case _ghostLinePart
                     Case 0
                         Chart.Axis(0).GridMinor.Line = CType(_lineGroupSettings.Clone, LegendStructures.LineGroupsStructure)
                         Chart.Axis(1).GridMinor.Line = CType(_lineGroupSettings.Clone, LegendStructures.LineGroupsStructure)
@@ -262,7 +262,7 @@ Partial Public NotInheritable Class BarChart3DFrm
                         Chart.Axis(1).GridMinor.LineAddEnds = CType(_lineEndSettings.Clone, LegendStructures.LineAddEndsType)
                 End Select
             Case 307
-                Select Case _sampleCount
+                Select Case _ghostLinePart
                     Case 0
                         Chart.Axis(2).GridMajor.Line = CType(_lineGroupSettings.Clone, LegendStructures.LineGroupsStructure)
                         Chart.Axis(3).GridMajor.Line = CType(_lineGroupSettings.Clone, LegendStructures.LineGroupsStructure)
@@ -272,27 +272,27 @@ Partial Public NotInheritable Class BarChart3DFrm
                 End Select
 
             Case 309
-                Select Case _sampleCount
+                Select Case _ghostLinePart
                     Case 0
                         Chart.Axis(4).Line = CType(_lineGroupSettings.Clone, LegendStructures.LineGroupsStructure)
                     Case 1 'arrows
                         Chart.Axis(4).LineAddEnds = CType(_lineEndSettings.Clone, LegendStructures.LineAddEndsType)
                 End Select
             Case 310
-                Select Case _sampleCount
+                Select Case _ghostLinePart
                     Case 0
                         Chart.Axis(4).GridMajor.Line = CType(_lineGroupSettings.Clone, LegendStructures.LineGroupsStructure)
                     Case 1 'arrows
                         Chart.Axis(4).GridMajor.LineAddEnds = CType(_lineEndSettings.Clone, LegendStructures.LineAddEndsType)
                 End Select
             Case 319
-                ' Legend and background frames take only the line style. _sampleCount is not read
+                ' Legend and background frames take only the line style. _ghostLinePart is not read
                 ' for these ids.
                 Chart.Legend.Frame = CType(_lineGroupSettings.Clone, LegendStructures.LineGroupsStructure)
             Case 329 'background
                 Chart.PD.BackgroundFrame = CType(_lineGroupSettings.Clone, LegendStructures.LineGroupsStructure)
             Case 333
-                Select Case _sampleCount
+                Select Case _ghostLinePart
                     Case 0
                         Chart.ReferenceValueFrame.Line = CType(_lineGroupSettings.Clone, LegendStructures.LineGroupsStructure)
                     Case 1 'arrows
@@ -315,7 +315,7 @@ Partial Public NotInheritable Class BarChart3DFrm
                 Chart.Wall(5).LineGroups = CType(_lineGroupSettings.Clone, LegendStructures.LineGroupsStructure)
                 'bar lines
             Case 573
-                Select Case _sampleCount
+                Select Case _ghostLinePart
                     Case 0
                         Chart.BarS.ConnectBetweenMeans.Line = CType(_lineGroupSettings.Clone, LegendStructures.LineGroupsStructure)
                     Case 1 'arrows
@@ -323,7 +323,7 @@ Partial Public NotInheritable Class BarChart3DFrm
                 End Select
 
             Case 557
-                Select Case _sampleCount
+                Select Case _ghostLinePart
                     Case 0
                         Chart.BarS.Border.Line = CType(_lineGroupSettings.Clone, LegendStructures.LineGroupsStructure)
                     Case 1 'arrows
@@ -331,7 +331,7 @@ Partial Public NotInheritable Class BarChart3DFrm
                 End Select
 
             Case 558
-                Select Case _sampleCount
+                Select Case _ghostLinePart
                     Case 0
                         Chart.BarS.Line.Line = CType(_lineGroupSettings.Clone, LegendStructures.LineGroupsStructure)
                     Case 1 'arrows
@@ -347,7 +347,7 @@ Partial Public NotInheritable Class BarChart3DFrm
 
             ' Id 561 restores the same connecting line as id 573.
             Case 561
-                Select Case _sampleCount
+                Select Case _ghostLinePart
                     Case 0
                         Chart.BarS.ConnectBetweenMeans.Line = CType(_lineGroupSettings.Clone, LegendStructures.LineGroupsStructure)
                     Case 1 'arrows

@@ -663,7 +663,7 @@ Partial Public NotInheritable Class BarChart3DFrm
     ''' Both counts start at 0. Integer division (\) by zero throws DivideByZeroException. With /
     ''' the result is a Double, so 5 / 0 gives Infinity and 0 / 0 gives NaN.
     ''' </summary>
-    Friend _sampleCount As Integer
+    Friend _ghostLinePart As Integer
     Friend _groupCount As Integer
     Friend _symbolGroupSettings As Reporting.LegendStructures.SymbolGroupsStructure
     Friend _dataChanged As Boolean

@@ -180,11 +180,11 @@ Partial Public NotInheritable Class BarChartFrm
             Case 219, 220
                 Chart.Meta = CType(_metaData.Clone, MetaType)
 
-            ' In each line code, _barCountFirst picks which held copy is written. 0 restores Line
+            ' In each line code, _ghostLinePart picks which held copy is written. 0 restores Line
             ' from _lineGroupsData, and 1 restores LineAddEnds from _lineAddEnds. Any other value
             ' leaves both untouched.
             Case 301
-                Select Case _barCountFirst
+                Select Case _ghostLinePart
                     Case 0
                         Chart.Axis(0).Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
                     Case 1
@@ -192,7 +192,7 @@ Partial Public NotInheritable Class BarChartFrm
                 End Select
 
             Case 302
-                Select Case _barCountFirst
+                Select Case _ghostLinePart
                     Case 0
                         Chart.Axis(1).Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
                     Case 1
@@ -200,7 +200,7 @@ Partial Public NotInheritable Class BarChartFrm
                 End Select
 
             Case 303
-                Select Case _barCountFirst
+                Select Case _ghostLinePart
                     Case 0
                         Chart.Axis(2).Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
                     Case 1
@@ -208,7 +208,7 @@ Partial Public NotInheritable Class BarChartFrm
                 End Select
 
             Case 304
-                Select Case _barCountFirst
+                Select Case _ghostLinePart
                     Case 0
                         Chart.Axis(3).Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
                     Case 1
@@ -218,7 +218,7 @@ Partial Public NotInheritable Class BarChartFrm
             ' One held copy is written to both axes, with a separate Clone call for each. Keeping
             ' two calls means the axes are not handed one shared result.
             Case 305
-                Select Case _barCountFirst
+                Select Case _ghostLinePart
                     Case 0
                         Chart.Axis(0).GridMajor.Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
                         Chart.Axis(1).GridMajor.Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
@@ -228,7 +228,7 @@ Partial Public NotInheritable Class BarChartFrm
                 End Select
 
             Case 306
-                Select Case _barCountFirst
+                Select Case _ghostLinePart
                     Case 0
                         Chart.Axis(0).GridMinor.Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
                         Chart.Axis(1).GridMinor.Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
@@ -239,7 +239,7 @@ Partial Public NotInheritable Class BarChartFrm
 
             ' Codes 307 and 308 write the same way to axes 3 and 2.
             Case 307
-                Select Case _barCountFirst
+                Select Case _ghostLinePart
                     Case 0
                         Chart.Axis(3).GridMajor.Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
                         Chart.Axis(2).GridMajor.Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
@@ -249,7 +249,7 @@ Partial Public NotInheritable Class BarChartFrm
                 End Select
 
             Case 308
-                Select Case _barCountFirst
+                Select Case _ghostLinePart
                     Case 0
                         Chart.Axis(3).GridMinor.Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
                         Chart.Axis(2).GridMinor.Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
@@ -261,7 +261,7 @@ Partial Public NotInheritable Class BarChartFrm
             ' Codes 309 and 310 write index 1 of GridLine1 and GridLine2, and 311 and 312 write
             ' index 0.
             Case 309
-                Select Case _barCountFirst
+                Select Case _ghostLinePart
                     Case 0
                         Chart.GridLine1(1).Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
                     Case 1
@@ -269,7 +269,7 @@ Partial Public NotInheritable Class BarChartFrm
                 End Select
 
             Case 310
-                Select Case _barCountFirst
+                Select Case _ghostLinePart
                     Case 0
                         Chart.GridLine2(1).Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
                     Case 1
@@ -277,7 +277,7 @@ Partial Public NotInheritable Class BarChartFrm
                 End Select
 
             Case 311
-                Select Case _barCountFirst
+                Select Case _ghostLinePart
                     Case 0
                         Chart.GridLine1(0).Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
                     Case 1
@@ -285,7 +285,7 @@ Partial Public NotInheritable Class BarChartFrm
                 End Select
 
             Case 312
-                Select Case _barCountFirst
+                Select Case _ghostLinePart
                     Case 0
                         Chart.GridLine2(0).Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
                     Case 1
@@ -308,7 +308,7 @@ Partial Public NotInheritable Class BarChartFrm
                 Chart.PlotData.BackgroundFrame = CType(_lineGroupsData.Clone, LineGroupsStructure)
 
             Case 333
-                Select Case _barCountFirst
+                Select Case _ghostLinePart
                     Case 0
                         Chart.BarExtendLine.Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
                     Case 1
@@ -317,7 +317,7 @@ Partial Public NotInheritable Class BarChartFrm
 
             ' Codes 573 and 561 restore the same ConnectBetweenMeans line.
             Case 573
-                Select Case _barCountFirst
+                Select Case _ghostLinePart
                     Case 0
                         Chart.BarS.ConnectBetweenMeans.Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
                     Case 1
@@ -325,7 +325,7 @@ Partial Public NotInheritable Class BarChartFrm
                 End Select
 
             Case 557
-                Select Case _barCountFirst
+                Select Case _ghostLinePart
                     Case 0
                         Chart.BarS.Border.Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
                     Case 1
@@ -334,7 +334,7 @@ Partial Public NotInheritable Class BarChartFrm
 
 
             Case 558
-                Select Case _barCountFirst
+                Select Case _ghostLinePart
                     Case 0
                         Chart.BarS.Line.Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
                     Case 1
@@ -352,7 +352,7 @@ Partial Public NotInheritable Class BarChartFrm
 
 
             Case 561
-                Select Case _barCountFirst
+                Select Case _ghostLinePart
                     Case 0
                         Chart.BarS.ConnectBetweenMeans.Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
                     Case 1
@@ -360,7 +360,7 @@ Partial Public NotInheritable Class BarChartFrm
                 End Select
 
             Case 562
-                Select Case _barCountFirst
+                Select Case _ghostLinePart
                     Case 0
                         Chart.BarS.ConnectWithinMeans.Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
                     Case 1

@@ -748,7 +748,7 @@ Partial Public NotInheritable Class BarChartFrm
     Friend _pageCountC As Integer
     Friend _pageCountD As Integer
     Friend _barWidthFactor As Double
-    Friend _barCountFirst As Integer
+    Friend _ghostLinePart As Integer
     Friend _barCountSecond As Integer
     Friend _metaData As Reporting.LegendStructures.MetaType
     Friend _symbolGroupsData As Reporting.LegendStructures.SymbolGroupsStructure

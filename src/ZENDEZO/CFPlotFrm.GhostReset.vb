@@ -128,11 +128,11 @@ Partial Public NotInheritable Class CFPlotFrm
             Case 48
                 _scatterPlot.Symbols.Group(_gridRowIndex) = DirectCast(_symbolSettings.Clone(), Reporting.LegendStructures.SymbolStructure)
             Case 49
-                ' _dataGroupCount chooses which saved copy applies. With 0, Line is restored from
+                ' _ghostLinePart chooses which saved copy applies. With 0, Line is restored from
                 ' _lineGroups; with 1, LineAddEnds is restored from _lineAddEnds. Any other value
                 ' leaves the previewed setting in place. The same rule holds for every nested
                 ' Select below.
-                Select Case _dataGroupCount
+                Select Case _ghostLinePart
                     Case 0
                         _scatterPlot.RegLine.Line = DirectCast(_lineGroups.Clone(), Reporting.LegendStructures.LineGroupsStructure)
                     Case 1
@@ -228,35 +228,35 @@ Partial Public NotInheritable Class CFPlotFrm
             Case 233
                 _scatterPlot.Axis(3).Ref.Format = DirectCast(_numberFormat.Clone(), Reporting.LegendStructures.NumberFormatStructure)
             Case 301
-                Select Case _dataGroupCount
+                Select Case _ghostLinePart
                     Case 0
                         _scatterPlot.Axis(0).Line = DirectCast(_lineGroups.Clone(), Reporting.LegendStructures.LineGroupsStructure)
                     Case 1
                         _scatterPlot.Axis(0).LineAddEnds = DirectCast(_lineAddEnds.Clone(), Reporting.LegendStructures.LineAddEndsType)
                 End Select
             Case 302
-                Select Case _dataGroupCount
+                Select Case _ghostLinePart
                     Case 0
                         _scatterPlot.Axis(1).Line = DirectCast(_lineGroups.Clone(), Reporting.LegendStructures.LineGroupsStructure)
                     Case 1
                         _scatterPlot.Axis(1).LineAddEnds = DirectCast(_lineAddEnds.Clone(), Reporting.LegendStructures.LineAddEndsType)
                 End Select
             Case 303
-                Select Case _dataGroupCount
+                Select Case _ghostLinePart
                     Case 0
                         _scatterPlot.Axis(2).Line = DirectCast(_lineGroups.Clone(), Reporting.LegendStructures.LineGroupsStructure)
                     Case 1
                         _scatterPlot.Axis(2).LineAddEnds = DirectCast(_lineAddEnds.Clone(), Reporting.LegendStructures.LineAddEndsType)
                 End Select
             Case 304
-                Select Case _dataGroupCount
+                Select Case _ghostLinePart
                     Case 0
                         _scatterPlot.Axis(3).Line = DirectCast(_lineGroups.Clone(), Reporting.LegendStructures.LineGroupsStructure)
                     Case 1
                         _scatterPlot.Axis(3).LineAddEnds = DirectCast(_lineAddEnds.Clone(), Reporting.LegendStructures.LineAddEndsType)
                 End Select
             Case 305
-                Select Case _dataGroupCount
+                Select Case _ghostLinePart
                     Case 0
                         ' One saved line goes to the major grid of both axis 0 and axis 1. Clone
                         ' is called once per axis, so the two are not given the same returned
@@ -268,7 +268,7 @@ Partial Public NotInheritable Class CFPlotFrm
                         _scatterPlot.Axis(1).GridMajor.LineAddEnds = DirectCast(_lineAddEnds.Clone(), Reporting.LegendStructures.LineAddEndsType)
                 End Select
             Case 306
-                Select Case _dataGroupCount
+                Select Case _ghostLinePart
                     Case 0
                         _scatterPlot.Axis(0).GridMinor.Line = DirectCast(_lineGroups.Clone(), Reporting.LegendStructures.LineGroupsStructure)
                         _scatterPlot.Axis(1).GridMinor.Line = DirectCast(_lineGroups.Clone(), Reporting.LegendStructures.LineGroupsStructure)
@@ -277,7 +277,7 @@ Partial Public NotInheritable Class CFPlotFrm
                         _scatterPlot.Axis(1).GridMinor.LineAddEnds = DirectCast(_lineAddEnds.Clone(), Reporting.LegendStructures.LineAddEndsType)
                 End Select
             Case 307
-                Select Case _dataGroupCount
+                Select Case _ghostLinePart
                     Case 0
                         ' For steps 307 and 308 the pair is axes 3 and 2, written in that order.
                         _scatterPlot.Axis(3).GridMajor.Line = DirectCast(_lineGroups.Clone(), Reporting.LegendStructures.LineGroupsStructure)
@@ -287,7 +287,7 @@ Partial Public NotInheritable Class CFPlotFrm
                         _scatterPlot.Axis(2).GridMajor.LineAddEnds = DirectCast(_lineAddEnds.Clone(), Reporting.LegendStructures.LineAddEndsType)
                 End Select
             Case 308
-                Select Case _dataGroupCount
+                Select Case _ghostLinePart
                     Case 0
                         _scatterPlot.Axis(3).GridMinor.Line = DirectCast(_lineGroups.Clone(), Reporting.LegendStructures.LineGroupsStructure)
                         _scatterPlot.Axis(2).GridMinor.Line = DirectCast(_lineGroups.Clone(), Reporting.LegendStructures.LineGroupsStructure)
@@ -296,7 +296,7 @@ Partial Public NotInheritable Class CFPlotFrm
                         _scatterPlot.Axis(2).GridMinor.LineAddEnds = DirectCast(_lineAddEnds.Clone(), Reporting.LegendStructures.LineAddEndsType)
                 End Select
             Case 309
-                Select Case _dataGroupCount
+                Select Case _ghostLinePart
                     Case 0
                         ' Steps 309 and 310 restore slot 1 of GridLine1 and GridLine2. Steps 311
                         ' and 312 restore slot 0.
@@ -305,14 +305,14 @@ Partial Public NotInheritable Class CFPlotFrm
                         _scatterPlot.GridLine1(1).LineAddEnds = DirectCast(_lineAddEnds.Clone(), Reporting.LegendStructures.LineAddEndsType)
                 End Select
             Case 310
-                Select Case _dataGroupCount
+                Select Case _ghostLinePart
                     Case 0
                         _scatterPlot.GridLine2(1).Line = DirectCast(_lineGroups.Clone(), Reporting.LegendStructures.LineGroupsStructure)
                     Case 1
                         _scatterPlot.GridLine2(1).LineAddEnds = DirectCast(_lineAddEnds.Clone(), Reporting.LegendStructures.LineAddEndsType)
                 End Select
             Case 311
-                Select Case _dataGroupCount
+                Select Case _ghostLinePart
                     Case 0
                         _scatterPlot.GridLine1(0).Line = DirectCast(_lineGroups.Clone(), Reporting.LegendStructures.LineGroupsStructure)
                     Case 1
@@ -320,21 +320,21 @@ Partial Public NotInheritable Class CFPlotFrm
                 End Select
 
             Case 312
-                Select Case _dataGroupCount
+                Select Case _ghostLinePart
                     Case 0
                         _scatterPlot.GridLine2(0).Line = DirectCast(_lineGroups.Clone(), Reporting.LegendStructures.LineGroupsStructure)
                     Case 1
                         _scatterPlot.GridLine2(0).LineAddEnds = DirectCast(_lineAddEnds.Clone(), Reporting.LegendStructures.LineAddEndsType)
                 End Select
             Case 317
-                Select Case _dataGroupCount
+                Select Case _ghostLinePart
                     Case 0
                         _scatterPlot.DataLine(0).Line = DirectCast(_lineGroups.Clone(), Reporting.LegendStructures.LineGroupsStructure)
                     Case 1
                         _scatterPlot.DataLine(0).LineAddEnds = DirectCast(_lineAddEnds.Clone(), Reporting.LegendStructures.LineAddEndsType)
                 End Select
             Case 318
-                Select Case _dataGroupCount
+                Select Case _ghostLinePart
                     Case 0
                         _scatterPlot.DataLine(1).Line = DirectCast(_lineGroups.Clone(), Reporting.LegendStructures.LineGroupsStructure)
                     Case 1
@@ -342,7 +342,7 @@ Partial Public NotInheritable Class CFPlotFrm
                 End Select
             Case 319
                 ' Steps 319, 320, 329, 601, 604, 606, 608 and 609 always restore Line from
-                ' _lineGroups, whatever _dataGroupCount holds.
+                ' _lineGroups, whatever _ghostLinePart holds.
                 _scatterPlot.Legend.Frame = DirectCast(_lineGroups.Clone(), Reporting.LegendStructures.LineGroupsStructure)
             Case 320
                 ' The Line slot is the CheckedList5 position plus one, read at reset time.
@@ -351,14 +351,14 @@ Partial Public NotInheritable Class CFPlotFrm
                 ' Comments slots are likewise one-based against the CheckedList7 selection.
                 _scatterPlot.Labs.Comments(CheckedList7.SelectedIndex + 1) = DirectCast(_textLines.Clone(), Reporting.LegendStructures.TextLineStructure)
             Case 322
-                Select Case _dataGroupCount
+                Select Case _ghostLinePart
                     Case 0
                         _scatterPlot.DataLine(2).Line = DirectCast(_lineGroups.Clone(), Reporting.LegendStructures.LineGroupsStructure)
                     Case 1
                         _scatterPlot.DataLine(2).LineAddEnds = DirectCast(_lineAddEnds.Clone(), Reporting.LegendStructures.LineAddEndsType)
                 End Select
             Case 323
-                Select Case _dataGroupCount
+                Select Case _ghostLinePart
                     Case 0
                         _scatterPlot.DataLine(3).Line = DirectCast(_lineGroups.Clone(), Reporting.LegendStructures.LineGroupsStructure)
                     Case 1
@@ -373,7 +373,7 @@ Partial Public NotInheritable Class CFPlotFrm
             Case 601
                 _scatterPlot.RegLine.Line = DirectCast(_lineGroups.Clone(), Reporting.LegendStructures.LineGroupsStructure)
             Case 602
-                Select Case _dataGroupCount
+                Select Case _ghostLinePart
                     Case 0
                         _scatterPlot.ResidLine.Line = DirectCast(_lineGroups.Clone(), Reporting.LegendStructures.LineGroupsStructure)
                     Case 1
@@ -388,7 +388,7 @@ Partial Public NotInheritable Class CFPlotFrm
             Case 609
                 _scatterPlot.ConnLine.Line = DirectCast(_lineGroups.Clone(), Reporting.LegendStructures.LineGroupsStructure)
             Case 610
-                Select Case _dataGroupCount
+                Select Case _ghostLinePart
                     Case 0
                         _scatterPlot.MeanLineVert.Line = DirectCast(_lineGroups.Clone(), Reporting.LegendStructures.LineGroupsStructure)
                     Case 1
@@ -396,7 +396,7 @@ Partial Public NotInheritable Class CFPlotFrm
                 End Select
 
             Case 611
-                Select Case _dataGroupCount
+                Select Case _ghostLinePart
                     Case 0
                         _scatterPlot.MeanLineHort.Line = DirectCast(_lineGroups.Clone(), Reporting.LegendStructures.LineGroupsStructure)
                     Case 1
@@ -417,7 +417,7 @@ Partial Public NotInheritable Class CFPlotFrm
         End Select
 
         ' Runs after every step, including numbers with no case and line steps where
-        ' _dataGroupCount matched nothing. The chart is therefore always redrawn once the reset
+        ' _ghostLinePart matched nothing. The chart is therefore always redrawn once the reset
         ' finishes.
         StartBackgroundRedraw()
 	End Sub

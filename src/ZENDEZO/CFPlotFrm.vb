@@ -914,7 +914,7 @@ Partial Public NotInheritable Class CFPlotFrm
     ''' later results instead of stopping with an error.
     ''' </summary>
     Friend _scaleFactor As Double
-    Friend _dataGroupCount As Integer
+    Friend _ghostLinePart As Integer
     Friend _boxPlotBorder As Reporting.LegendStructures.BorderBoxPlotType
     Friend _dotPlotBorder As Reporting.LegendStructures.BorderDotPlotType
     Friend _dTraceBorder As Reporting.LegendStructures.BorderDTraceType

@@ -349,24 +349,24 @@ Partial Public NotInheritable Class DblDendroFrm
                 _dendroStructure.Meta = CType(_plotMeta.Clone, MetaType)
 
             Case 301
-                ' _lineCount picks the part to set: 0 for the line style, 1 for the end style. Any
+                ' _ghostLinePart picks the part to set: 0 for the line style, 1 for the end style. Any
                 ' other value leaves the element unchanged.
-                Select Case _lineCount
+                Select Case _ghostLinePart
                     Case 0 : _dendroStructure.Axis(0).Line = CType(_lineGroupSettings.Clone, LineGroupsStructure)
                     Case 1 : _dendroStructure.Axis(0).LineAddEnds = CType(_lineEndStyle.Clone, LineAddEndsType)
                 End Select
             Case 302
-                Select Case _lineCount
+                Select Case _ghostLinePart
                     Case 0 : _dendroStructure.Axis(1).Line = CType(_lineGroupSettings.Clone, LineGroupsStructure)
                     Case 1 : _dendroStructure.Axis(1).LineAddEnds = CType(_lineEndStyle.Clone, LineAddEndsType)
                 End Select
             Case 303
-                Select Case _lineCount
+                Select Case _ghostLinePart
                     Case 0 : _dendroStructure.Axis(2).Line = CType(_lineGroupSettings.Clone, LineGroupsStructure)
                     Case 1 : _dendroStructure.Axis(2).LineAddEnds = CType(_lineEndStyle.Clone, LineAddEndsType)
                 End Select
             Case 304
-                Select Case _lineCount
+                Select Case _ghostLinePart
                     Case 0 : _dendroStructure.Axis(3).Line = CType(_lineGroupSettings.Clone, LineGroupsStructure)
                     Case 1 : _dendroStructure.Axis(3).LineAddEnds = CType(_lineEndStyle.Clone, LineAddEndsType)
                 End Select
@@ -375,7 +375,7 @@ Partial Public NotInheritable Class DblDendroFrm
             ' axes 3 and 2 for codes 307 and 308. Each axis gets its own clone, so the pair does
             ' not share one object.
             Case 305
-                Select Case _lineCount
+                Select Case _ghostLinePart
                     Case 0
                         _dendroStructure.Axis(0).GridMajor.Line = CType(_lineGroupSettings.Clone, LineGroupsStructure)
                         _dendroStructure.Axis(1).GridMajor.Line = CType(_lineGroupSettings.Clone, LineGroupsStructure)
@@ -385,7 +385,7 @@ Partial Public NotInheritable Class DblDendroFrm
                 End Select
 
             Case 306
-                Select Case _lineCount
+                Select Case _ghostLinePart
                     Case 0
                         _dendroStructure.Axis(0).GridMinor.Line = CType(_lineGroupSettings.Clone, LineGroupsStructure)
                         _dendroStructure.Axis(1).GridMinor.Line = CType(_lineGroupSettings.Clone, LineGroupsStructure)
@@ -395,7 +395,7 @@ Partial Public NotInheritable Class DblDendroFrm
                 End Select
 
             Case 307
-                Select Case _lineCount
+                Select Case _ghostLinePart
                     Case 0
                         _dendroStructure.Axis(3).GridMajor.Line = CType(_lineGroupSettings.Clone, LineGroupsStructure)
                         _dendroStructure.Axis(2).GridMajor.Line = CType(_lineGroupSettings.Clone, LineGroupsStructure)
@@ -405,7 +405,7 @@ Partial Public NotInheritable Class DblDendroFrm
                 End Select
 
             Case 308
-                Select Case _lineCount
+                Select Case _ghostLinePart
                     Case 0
                         _dendroStructure.Axis(3).GridMinor.Line = CType(_lineGroupSettings.Clone, LineGroupsStructure)
                         _dendroStructure.Axis(2).GridMinor.Line = CType(_lineGroupSettings.Clone, LineGroupsStructure)
@@ -415,22 +415,22 @@ Partial Public NotInheritable Class DblDendroFrm
                 End Select
 
             Case 309
-                Select Case _lineCount
+                Select Case _ghostLinePart
                     Case 0 : _dendroStructure.GridLine1(1).Line = CType(_lineGroupSettings.Clone, LineGroupsStructure)
                     Case 1 : _dendroStructure.GridLine1(1).LineAddEnds = CType(_lineEndStyle.Clone, LineAddEndsType)
                 End Select
             Case 310
-                Select Case _lineCount
+                Select Case _ghostLinePart
                     Case 0 : _dendroStructure.GridLine2(1).Line = CType(_lineGroupSettings.Clone, LineGroupsStructure)
                     Case 1 : _dendroStructure.GridLine2(1).LineAddEnds = CType(_lineEndStyle.Clone, LineAddEndsType)
                 End Select
             Case 311
-                Select Case _lineCount
+                Select Case _ghostLinePart
                     Case 0 : _dendroStructure.GridLine1(0).Line = CType(_lineGroupSettings.Clone, LineGroupsStructure)
                     Case 1 : _dendroStructure.GridLine1(0).LineAddEnds = CType(_lineEndStyle.Clone, LineAddEndsType)
                 End Select
             Case 312
-                Select Case _lineCount
+                Select Case _ghostLinePart
                     Case 0 : _dendroStructure.GridLine2(0).Line = CType(_lineGroupSettings.Clone, LineGroupsStructure)
                     Case 1 : _dendroStructure.GridLine2(0).LineAddEnds = CType(_lineEndStyle.Clone, LineAddEndsType)
                 End Select
@@ -464,12 +464,12 @@ Partial Public NotInheritable Class DblDendroFrm
                 _dendroStructure.GL.LabelFormat = CType(_numberFormat.Clone, NumberFormatStructure)
 
             Case 557
-                Select Case _lineCount
+                Select Case _ghostLinePart
                     Case 0 : _dendroStructure.Parms.ClusterLineRows.Line = CType(_lineGroupSettings.Clone, LineGroupsStructure)
                     Case 1 : _dendroStructure.Parms.ClusterLineRows.LineAddEnds = CType(_lineEndStyle.Clone, LineAddEndsType)
                 End Select
             Case 558
-                Select Case _lineCount
+                Select Case _ghostLinePart
                     ' Non-cluster row lines keep the line and its ends in two separate fields,
                     ' unlike cluster lines, which hold both under one object.
                     Case 0 : _dendroStructure.Parms.NonClusterLineRows = CType(_lineGroupSettings.Clone, LineGroupsStructure)
@@ -481,12 +481,12 @@ Partial Public NotInheritable Class DblDendroFrm
             Case 560 : _dendroStructure.Parms.ClusterFillRows = CType(_fillGroupSettings.Clone, FillGroupsStructure)
 
             Case 567
-                Select Case _lineCount
+                Select Case _ghostLinePart
                     Case 0 : _dendroStructure.Parms.ClusterLineVars.Line = CType(_lineGroupSettings.Clone, LineGroupsStructure)
                     Case 1 : _dendroStructure.Parms.ClusterLineVars.LineAddEnds = CType(_lineEndStyle.Clone, LineAddEndsType)
                 End Select
             Case 568
-                Select Case _lineCount
+                Select Case _ghostLinePart
                     Case 0 : _dendroStructure.Parms.NonClusterLineVars = CType(_lineGroupSettings.Clone, LineGroupsStructure)
                     Case 1 : _dendroStructure.Parms.NonClusterLineAddEndsVars = CType(_lineEndStyle.Clone, LineAddEndsType)
                 End Select

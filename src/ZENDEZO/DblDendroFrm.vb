@@ -898,7 +898,7 @@ Partial Public NotInheritable Class DblDendroFrm
    Friend _fillGroupSettings As LegendStructures.FillGroupsStructure
    Friend _lineGroupSettings As LegendStructures.LineGroupsStructure
    Friend _lineEndStyle As LegendStructures.LineAddEndsType
-   Friend _lineCount As Integer
+   Friend _ghostLinePart As Integer
    Friend _plotMeta As LegendStructures.MetaType
    Friend _symbolGroupSettings As LegendStructures.SymbolGroupsStructure
    Friend _numberFormat As LegendStructures.NumberFormatStructure

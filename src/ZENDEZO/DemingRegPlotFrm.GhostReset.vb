@@ -10,7 +10,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
     ''' then hides the selection boxes. The snapshot field for that code must hold a value. Calling
     ''' Clone on Nothing throws a NullReferenceException before anything is restored or hidden.
     ''' DirectCast throws an InvalidCastException if Clone returns an object of another type. A code
-    ''' with no Case restores nothing. So does a _valueE other than 0 or 1 in the line branches.
+    ''' with no Case restores nothing. So does a _ghostLinePart other than 0 or 1 in the line branches.
     ''' </summary>
     Public Sub GhostReset()
 
@@ -102,10 +102,10 @@ Partial Public NotInheritable Class DemingRegPlotFrm
             Case 48
                 Plot.Symbols.Group(_valueF) = DirectCast(_symbol.Clone, SymbolStructure)
             Case 49
-                ' _valueE decides which part of the line style reverts. 0 restores Line from
+                ' _ghostLinePart decides which part of the line style reverts. 0 restores Line from
                 ' _lineGroups and 1 restores LineAddEnds from _lineAddEnds. The part not chosen
                 ' keeps its current value.
-                Select Case _valueE
+                Select Case _ghostLinePart
                     Case 0
                         Plot.RegLine.Line = DirectCast(_lineGroups.Clone, LineGroupsStructure)
                     Case 1
@@ -203,35 +203,35 @@ Partial Public NotInheritable Class DemingRegPlotFrm
             Case 233
                 Plot.Axis(3).Ref.Format = DirectCast(_numberFormat.Clone, NumberFormatStructure)
             Case 300
-                Select Case _valueE
+                Select Case _ghostLinePart
                     Case 0
                         Plot.Line45.Line = DirectCast(_lineGroups.Clone, LineGroupsStructure)
                     Case 1
                         Plot.Line45.LineAddEnds = DirectCast(_lineAddEnds.Clone, LineAddEndsType)
                 End Select
             Case 301
-                Select Case _valueE
+                Select Case _ghostLinePart
                     Case 0
                         Plot.Axis(0).Line = DirectCast(_lineGroups.Clone, LineGroupsStructure)
                     Case 1
                         Plot.Axis(0).LineAddEnds = DirectCast(_lineAddEnds.Clone, LineAddEndsType)
                 End Select
             Case 302
-                Select Case _valueE
+                Select Case _ghostLinePart
                     Case 0
                         Plot.Axis(1).Line = DirectCast(_lineGroups.Clone, LineGroupsStructure)
                     Case 1
                         Plot.Axis(1).LineAddEnds = DirectCast(_lineAddEnds.Clone, LineAddEndsType)
                 End Select
             Case 303
-                Select Case _valueE
+                Select Case _ghostLinePart
                     Case 0
                         Plot.Axis(2).Line = DirectCast(_lineGroups.Clone, LineGroupsStructure)
                     Case 1
                         Plot.Axis(2).LineAddEnds = DirectCast(_lineAddEnds.Clone, LineAddEndsType)
                 End Select
             Case 304
-                Select Case _valueE
+                Select Case _ghostLinePart
                     Case 0
                         Plot.Axis(3).Line = DirectCast(_lineGroups.Clone, LineGroupsStructure)
                     Case 1
@@ -241,7 +241,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
             ' snapshot. Every setting held in those AxisParmsType objects reverts, not only the
             ' part that was being edited. Code 218 does the same for Axis(0) and Axis(1).
             Case 305
-                Select Case _valueE
+                Select Case _ghostLinePart
                     Case 0
                         Plot.Axis(0).GridMajor.Line = DirectCast(_lineGroups.Clone, LineGroupsStructure)
                         Plot.Axis(1).GridMajor.Line = DirectCast(_lineGroups.Clone, LineGroupsStructure)
@@ -250,7 +250,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                         Plot.Axis(1).GridMajor.LineAddEnds = DirectCast(_lineAddEnds.Clone, LineAddEndsType)
                 End Select
             Case 306
-                Select Case _valueE
+                Select Case _ghostLinePart
                     Case 0
                         Plot.Axis(0).GridMinor.Line = DirectCast(_lineGroups.Clone, LineGroupsStructure)
                         Plot.Axis(1).GridMinor.Line = DirectCast(_lineGroups.Clone, LineGroupsStructure)
@@ -259,7 +259,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                         Plot.Axis(1).GridMinor.LineAddEnds = DirectCast(_lineAddEnds.Clone, LineAddEndsType)
                 End Select
             Case 307
-                Select Case _valueE
+                Select Case _ghostLinePart
                     Case 0
                         Plot.Axis(3).GridMajor.Line = DirectCast(_lineGroups.Clone, LineGroupsStructure)
                         Plot.Axis(2).GridMajor.Line = DirectCast(_lineGroups.Clone, LineGroupsStructure)
@@ -268,7 +268,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                         Plot.Axis(2).GridMajor.LineAddEnds = DirectCast(_lineAddEnds.Clone, LineAddEndsType)
                 End Select
             Case 308
-                Select Case _valueE
+                Select Case _ghostLinePart
                     Case 0
                         Plot.Axis(3).GridMinor.Line = DirectCast(_lineGroups.Clone, LineGroupsStructure)
                         Plot.Axis(2).GridMinor.Line = DirectCast(_lineGroups.Clone, LineGroupsStructure)
@@ -277,28 +277,28 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                         Plot.Axis(2).GridMinor.LineAddEnds = DirectCast(_lineAddEnds.Clone, LineAddEndsType)
                 End Select
             Case 309
-                Select Case _valueE
+                Select Case _ghostLinePart
                     Case 0
                         Plot.GridLine1(1).Line = DirectCast(_lineGroups.Clone, LineGroupsStructure)
                     Case 1
                         Plot.GridLine1(1).LineAddEnds = DirectCast(_lineAddEnds.Clone, LineAddEndsType)
                 End Select
             Case 310
-                Select Case _valueE
+                Select Case _ghostLinePart
                     Case 0
                         Plot.GridLine2(1).Line = DirectCast(_lineGroups.Clone, LineGroupsStructure)
                     Case 1
                         Plot.GridLine2(1).LineAddEnds = DirectCast(_lineAddEnds.Clone, LineAddEndsType)
                 End Select
             Case 311
-                Select Case _valueE
+                Select Case _ghostLinePart
                     Case 0
                         Plot.GridLine1(0).Line = DirectCast(_lineGroups.Clone, LineGroupsStructure)
                     Case 1
                         Plot.GridLine1(0).LineAddEnds = DirectCast(_lineAddEnds.Clone, LineAddEndsType)
                 End Select
             Case 312
-                Select Case _valueE
+                Select Case _ghostLinePart
                     Case 0
                         Plot.GridLine2(0).Line = DirectCast(_lineGroups.Clone, LineGroupsStructure)
                     Case 1
@@ -313,14 +313,14 @@ Partial Public NotInheritable Class DemingRegPlotFrm
             Case 316
                 Plot.BorderDotHort = DirectCast(_dotPlotBorder.Clone, BorderDotPlotType)
             Case 317
-                Select Case _valueE
+                Select Case _ghostLinePart
                     Case 0
                         Plot.DataLine(0).Line = DirectCast(_lineGroups.Clone, LineGroupsStructure)
                     Case 1
                         Plot.DataLine(0).LineAddEnds = DirectCast(_lineAddEnds.Clone, LineAddEndsType)
                 End Select
             Case 318
-                Select Case _valueE
+                Select Case _ghostLinePart
                     Case 0
                         Plot.DataLine(1).Line = DirectCast(_lineGroups.Clone, LineGroupsStructure)
                     Case 1
@@ -341,14 +341,14 @@ Partial Public NotInheritable Class DemingRegPlotFrm
                 ' entry restores Plot.Labs.Comments(1).
                 Plot.Labs.Comments(GetCheckedListBox07().SelectedIndex + 1) = DirectCast(_textLine.Clone, TextLineStructure)
             Case 322
-                Select Case _valueE
+                Select Case _ghostLinePart
                     Case 0
                         Plot.DataLine(2).Line = DirectCast(_lineGroups.Clone, LineGroupsStructure)
                     Case 1
                         Plot.DataLine(2).LineAddEnds = DirectCast(_lineAddEnds.Clone, LineAddEndsType)
                 End Select
             Case 323
-                Select Case _valueE
+                Select Case _ghostLinePart
                     Case 0
                         Plot.DataLine(3).Line = DirectCast(_lineGroups.Clone, LineGroupsStructure)
                     Case 1
@@ -382,11 +382,11 @@ Partial Public NotInheritable Class DemingRegPlotFrm
             Case 600
                 Plot.Symbols = DirectCast(_symbolGroups.Clone, SymbolGroupsStructure)
             Case 601
-                ' Unlike code 49, this branch does not look at _valueE. RegLine.Line is restored
+                ' Unlike code 49, this branch does not look at _ghostLinePart. RegLine.Line is restored
                 ' and RegLine.LineAddEnds is left as it is.
                 Plot.RegLine.Line = DirectCast(_lineGroups.Clone, LineGroupsStructure)
             Case 602
-                Select Case _valueE
+                Select Case _ghostLinePart
                     Case 0
                         Plot.DemingResidLine.Line = DirectCast(_lineGroups.Clone, LineGroupsStructure)
                     Case 1
@@ -407,14 +407,14 @@ Partial Public NotInheritable Class DemingRegPlotFrm
             Case 609
                 Plot.ConnLine.Line = DirectCast(_lineGroups.Clone, LineGroupsStructure)
             Case 610
-                Select Case _valueE
+                Select Case _ghostLinePart
                     Case 0
                         Plot.MeanLineVert.Line = DirectCast(_lineGroups.Clone, LineGroupsStructure)
                     Case 1
                         Plot.MeanLineVert.LineAddEnds = DirectCast(_lineAddEnds.Clone, LineAddEndsType)
                 End Select
             Case 611
-                Select Case _valueE
+                Select Case _ghostLinePart
                     Case 0
                         Plot.MeanLineHort.Line = DirectCast(_lineGroups.Clone, LineGroupsStructure)
                     Case 1

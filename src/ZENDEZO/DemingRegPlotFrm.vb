@@ -1040,7 +1040,7 @@ Partial Public NotInheritable Class DemingRegPlotFrm
     ''' NaN for 0.0 / 0.0, and that value passes silently into later arithmetic.
     ''' </summary>
     Friend _scaleFactor As Double
-    Friend _valueE As Integer
+    Friend _ghostLinePart As Integer
     Friend _boxPlotBorder As Reporting.LegendStructures.BorderBoxPlotType
     Friend _dotPlotBorder As Reporting.LegendStructures.BorderDotPlotType
     Friend _dTraceBorder As Reporting.LegendStructures.BorderDTraceType

@@ -206,38 +206,38 @@ Partial Class HistogramFrm
             Case GhostActions_Enum.NUMFORMAT4
                 Me._histogram.Axis(3).Ref.Format = Me._numberFormatStructure.Clone
             Case GhostActions_Enum.LNA1
-                ' _intSetting11 tells which part of the line was edited: 0 restores the line style
+                ' _ghostLinePart tells which part of the line was edited: 0 restores the line style
                 ' and 1 restores the end additions. Any other value restores nothing for this
                 ' element.
-                Select Case Me._intSetting11
+                Select Case Me._ghostLinePart
                     Case 0
                         Me._histogram.Axis(0).Line = Me._lineGroupsStructure.Clone
                     Case 1
                         Me._histogram.Axis(0).LineAddEnds = Me._lineAddEndsType.Clone
                 End Select
             Case GhostActions_Enum.LNA2
-                Select Case Me._intSetting11
+                Select Case Me._ghostLinePart
                     Case 0
                         Me._histogram.Axis(1).Line = Me._lineGroupsStructure.Clone
                     Case 1
                         Me._histogram.Axis(1).LineAddEnds = Me._lineAddEndsType.Clone
                 End Select
             Case GhostActions_Enum.LNA3
-                Select Case Me._intSetting11
+                Select Case Me._ghostLinePart
                     Case 0
                         Me._histogram.Axis(2).Line = Me._lineGroupsStructure.Clone
                     Case 1
                         Me._histogram.Axis(2).LineAddEnds = Me._lineAddEndsType.Clone
                 End Select
             Case GhostActions_Enum.LNA4
-                Select Case Me._intSetting11
+                Select Case Me._ghostLinePart
                     Case 0
                         Me._histogram.Axis(3).Line = Me._lineGroupsStructure.Clone
                     Case 1
                         Me._histogram.Axis(3).LineAddEnds = Me._lineAddEndsType.Clone
                 End Select
             Case GhostActions_Enum.LNGMH
-                Select Case Me._intSetting11
+                Select Case Me._ghostLinePart
                     Case 0
                         ' One major grid edit governs both axes 0 and 1, so the same saved line is
                         ' written to both.
@@ -248,7 +248,7 @@ Partial Class HistogramFrm
                         Me._histogram.Axis(1).GridMajor.LineAddEnds = Me._lineAddEndsType.Clone
                 End Select
             Case GhostActions_Enum.LNGMIH
-                Select Case Me._intSetting11
+                Select Case Me._ghostLinePart
                     Case 0
                         Me._histogram.Axis(0).GridMinor.Line = Me._lineGroupsStructure.Clone
                         Me._histogram.Axis(1).GridMinor.Line = Me._lineGroupsStructure.Clone
@@ -257,7 +257,7 @@ Partial Class HistogramFrm
                         Me._histogram.Axis(1).GridMinor.LineAddEnds = Me._lineAddEndsType.Clone
                 End Select
             Case GhostActions_Enum.LNGMH2
-                Select Case Me._intSetting11
+                Select Case Me._ghostLinePart
                     Case 0
                         ' Axes 3 and 2 likewise share one saved grid line for this edit.
                         Me._histogram.Axis(3).GridMajor.Line = Me._lineGroupsStructure.Clone
@@ -267,7 +267,7 @@ Partial Class HistogramFrm
                         Me._histogram.Axis(2).GridMajor.LineAddEnds = Me._lineAddEndsType.Clone
                 End Select
             Case GhostActions_Enum.LNGMIH2
-                Select Case Me._intSetting11
+                Select Case Me._ghostLinePart
                     Case 0
                         Me._histogram.Axis(3).GridMinor.Line = Me._lineGroupsStructure.Clone
                         Me._histogram.Axis(2).GridMinor.Line = Me._lineGroupsStructure.Clone
@@ -276,7 +276,7 @@ Partial Class HistogramFrm
                         Me._histogram.Axis(2).GridMinor.LineAddEnds = Me._lineAddEndsType.Clone
                 End Select
             Case GhostActions_Enum.LNGMV
-                Select Case Me._intSetting11
+                Select Case Me._ghostLinePart
                     Case 0
                         ' GridLine1 and GridLine2 slot 1 belong to the LNGMV and LNGMIV actions,
                         ' and slot 0 to their 0 suffixed counterparts.
@@ -285,21 +285,21 @@ Partial Class HistogramFrm
                         Me._histogram.GridLine1(1).LineAddEnds = Me._lineAddEndsType.Clone
                 End Select
             Case GhostActions_Enum.LNGMIV
-                Select Case Me._intSetting11
+                Select Case Me._ghostLinePart
                     Case 0
                         Me._histogram.GridLine2(1).Line = Me._lineGroupsStructure.Clone
                     Case 1
                         Me._histogram.GridLine2(1).LineAddEnds = Me._lineAddEndsType.Clone
                 End Select
             Case GhostActions_Enum.LNGMV0
-                Select Case Me._intSetting11
+                Select Case Me._ghostLinePart
                     Case 0
                         Me._histogram.GridLine1(0).Line = Me._lineGroupsStructure.Clone
                     Case 1
                         Me._histogram.GridLine1(0).LineAddEnds = Me._lineAddEndsType.Clone
                 End Select
             Case GhostActions_Enum.LNGMIV0
-                Select Case Me._intSetting11
+                Select Case Me._ghostLinePart
                     Case 0
                         Me._histogram.GridLine2(0).Line = Me._lineGroupsStructure.Clone
                     Case 1
@@ -328,7 +328,7 @@ Partial Class HistogramFrm
             Case GhostActions_Enum.GRBORDERNO
                 Me._histogram.Normal.Border.Line = Me._lineGroupsStructure.Clone
             Case GhostActions_Enum.GRMEANCOLOR
-                Select Case Me._intSetting11
+                Select Case Me._ghostLinePart
                     Case 0
                         Me._histogram.MeanLineHort.Border.Line = Me._lineGroupsStructure.Clone
                     Case 1

@@ -684,7 +684,7 @@ Partial Public NotInheritable Class HistogramFrm
     ''' checked first.
     ''' </summary>
     Friend _doubleSetting1 As Double
-    Friend _intSetting11 As Integer
+    Friend _ghostLinePart As Integer
     Friend _borderBoxPlotType As Reporting.LegendStructures.BorderBoxPlotType
     Friend _borderDotPlotType As Reporting.LegendStructures.BorderDotPlotType
     Friend _metaType As Reporting.LegendStructures.MetaType

@@ -239,10 +239,10 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 MosaicPlot.Meta = MetaInfo.Clone
 
 
-            ' For the line codes, LegendColumns picks the part to restore: 0 restores Line and 1
+            ' For the line codes, _ghostLinePart picks the part to restore: 0 restores Line and 1
             ' restores LineAddEnds. Any other value restores nothing.
             Case 301
-                Select Case LegendColumns
+                Select Case _ghostLinePart
                     Case 0
                         MosaicPlot.Axis(0).Line = LineGroupsData.Clone
 
@@ -252,7 +252,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 End Select
 
             Case 302
-                Select Case LegendColumns
+                Select Case _ghostLinePart
                     Case 0
                         MosaicPlot.Axis(1).Line = LineGroupsData.Clone
 
@@ -262,7 +262,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 End Select
 
             Case 303
-                Select Case LegendColumns
+                Select Case _ghostLinePart
                     Case 0
                         MosaicPlot.Axis(2).Line = LineGroupsData.Clone
 
@@ -272,7 +272,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 End Select
 
             Case 304
-                Select Case LegendColumns
+                Select Case _ghostLinePart
                     Case 0
                         MosaicPlot.Axis(3).Line = LineGroupsData.Clone
 
@@ -284,7 +284,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
             ' One saved value is restored into both axes 0 and 1, because grid edits apply to the
             ' pair together.
             Case 305
-                Select Case LegendColumns
+                Select Case _ghostLinePart
                     Case 0
                         MosaicPlot.Axis(0).GridMajor.Line = LineGroupsData.Clone
                         MosaicPlot.Axis(1).GridMajor.Line = LineGroupsData.Clone
@@ -296,7 +296,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 End Select
 
             Case 306
-                Select Case LegendColumns
+                Select Case _ghostLinePart
                     Case 0
                         MosaicPlot.Axis(0).GridMinor.Line = LineGroupsData.Clone
                         MosaicPlot.Axis(1).GridMinor.Line = LineGroupsData.Clone
@@ -309,7 +309,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
 
             ' Codes 307 and 308 restore the grid pair on axes 3 and 2 from a single saved value.
             Case 307
-                Select Case LegendColumns
+                Select Case _ghostLinePart
                     Case 0
                         MosaicPlot.Axis(3).GridMajor.Line = LineGroupsData.Clone
                         MosaicPlot.Axis(2).GridMajor.Line = LineGroupsData.Clone
@@ -321,7 +321,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 End Select
 
             Case 308
-                Select Case LegendColumns
+                Select Case _ghostLinePart
                     Case 0
                         MosaicPlot.Axis(3).GridMinor.Line = LineGroupsData.Clone
                         MosaicPlot.Axis(2).GridMinor.Line = LineGroupsData.Clone
@@ -335,7 +335,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
             ' Codes 309 and 310 use index 1 of GridLine1 and GridLine2. Codes 311 and 312 use
             ' index 0.
             Case 309
-                Select Case LegendColumns
+                Select Case _ghostLinePart
                     Case 0
                         MosaicPlot.GridLine1(1).Line = LineGroupsData.Clone
 
@@ -345,7 +345,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 End Select
 
             Case 310
-                Select Case LegendColumns
+                Select Case _ghostLinePart
                     Case 0
                         MosaicPlot.GridLine2(1).Line = LineGroupsData.Clone
 
@@ -355,7 +355,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 End Select
 
             Case 311
-                Select Case LegendColumns
+                Select Case _ghostLinePart
                     Case 0
                         MosaicPlot.GridLine1(0).Line = LineGroupsData.Clone
 
@@ -365,7 +365,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 End Select
 
             Case 312
-                Select Case LegendColumns
+                Select Case _ghostLinePart
                     Case 0
                         MosaicPlot.GridLine2(0).Line = LineGroupsData.Clone
 
@@ -392,7 +392,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 MosaicPlot.PD.BackgroundFrame = LineGroupsData.Clone
 
             Case 333
-                Select Case LegendColumns
+                Select Case _ghostLinePart
                     Case 0
                         MosaicPlot.BarExtendLine.Line = LineGroupsData.Clone
 
@@ -402,7 +402,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 End Select
 
             Case 573
-                Select Case LegendColumns
+                Select Case _ghostLinePart
                     Case 0
                         MosaicPlot.BarS.ConnectBetweenMeans.Line = LineGroupsData.Clone
 
@@ -412,7 +412,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 End Select
 
             Case 557
-                Select Case LegendColumns
+                Select Case _ghostLinePart
                     Case 0
                         MosaicPlot.BarS.Border.Line = LineGroupsData.Clone
 
@@ -422,7 +422,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 End Select
 
             Case 558
-                Select Case LegendColumns
+                Select Case _ghostLinePart
                     Case 0
                         MosaicPlot.BarS.Line.Line = LineGroupsData.Clone
 
@@ -440,7 +440,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
             ' Codes 561 and 573 both restore ConnectBetweenMeans. Each code is a separate Case
             ' value, so their order in the Select does not matter.
             Case 561
-                Select Case LegendColumns
+                Select Case _ghostLinePart
                     Case 0
                         MosaicPlot.BarS.ConnectBetweenMeans.Line = LineGroupsData.Clone
 
@@ -450,7 +450,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
                 End Select
 
             Case 562
-                Select Case LegendColumns
+                Select Case _ghostLinePart
                     Case 0
                         MosaicPlot.BarS.ConnectWithinMeans.Line = LineGroupsData.Clone
 

@@ -791,7 +791,7 @@ Partial Public NotInheritable Class MosaicPlotFrm
     ''' so a scale that was never set surfaces as wrong output instead of an error.
     ''' </summary>
     Friend AxisScale As Double
-    Friend LegendColumns As Integer
+    Friend _ghostLinePart As Integer
     Friend SymbolCount As Integer
     Friend MetaInfo As Reporting.LegendStructures.MetaType
     Friend SymbolGroupsData As Reporting.LegendStructures.SymbolGroupsStructure

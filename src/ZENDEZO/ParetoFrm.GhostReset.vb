@@ -193,38 +193,38 @@ Partial Public NotInheritable Class ParetoFrm
                 _barChart.Meta = CType(_meta.Clone, MetaType)
 
             Case 301
-                ' For every line case, _intValue5 chooses the part to restore: 0 is the line
+                ' For every line case, _ghostLinePart chooses the part to restore: 0 is the line
                 ' style, 1 is the end additions. Any other value restores nothing, but the redraw
                 ' still runs.
-                Select Case _intValue5
+                Select Case _ghostLinePart
                     Case 0
                         _barChart.Axis(0).Line = CType(_lineGroups.Clone, LineGroupsStructure)
                     Case 1
                         _barChart.Axis(0).LineAddEnds = CType(_lineEnds.Clone, LineAddEndsType)
                 End Select
             Case 302
-                Select Case _intValue5
+                Select Case _ghostLinePart
                     Case 0
                         _barChart.Axis(1).Line = CType(_lineGroups.Clone, LineGroupsStructure)
                     Case 1
                         _barChart.Axis(1).LineAddEnds = CType(_lineEnds.Clone, LineAddEndsType)
                 End Select
             Case 303
-                Select Case _intValue5
+                Select Case _ghostLinePart
                     Case 0
                         _barChart.Axis(2).Line = CType(_lineGroups.Clone, LineGroupsStructure)
                     Case 1
                         _barChart.Axis(2).LineAddEnds = CType(_lineEnds.Clone, LineAddEndsType)
                 End Select
             Case 304
-                Select Case _intValue5
+                Select Case _ghostLinePart
                     Case 0
                         _barChart.Axis(3).Line = CType(_lineGroups.Clone, LineGroupsStructure)
                     Case 1
                         _barChart.Axis(3).LineAddEnds = CType(_lineEnds.Clone, LineAddEndsType)
                 End Select
             Case 305
-                Select Case _intValue5 'horizontal (0) grids
+                Select Case _ghostLinePart 'horizontal (0) grids
                     ' One held line setting goes to both axes of the pair, so after a reset the
                     ' two grids match even if they differed before.
                     Case 0
@@ -235,7 +235,7 @@ Partial Public NotInheritable Class ParetoFrm
                         _barChart.Axis(1).GridMajor.LineAddEnds = CType(_lineEnds.Clone, LineAddEndsType)
                 End Select
             Case 306
-                Select Case _intValue5
+                Select Case _ghostLinePart
                     Case 0
                         _barChart.Axis(0).GridMinor.Line = CType(_lineGroups.Clone, LineGroupsStructure)
                         _barChart.Axis(1).GridMinor.Line = CType(_lineGroups.Clone, LineGroupsStructure)
@@ -244,7 +244,7 @@ Partial Public NotInheritable Class ParetoFrm
                         _barChart.Axis(1).GridMinor.LineAddEnds = CType(_lineEnds.Clone, LineAddEndsType)
                 End Select
             Case 307 'Vertical (2) grids
-                Select Case _intValue5
+                Select Case _ghostLinePart
                     Case 0
                         _barChart.Axis(3).GridMajor.Line = CType(_lineGroups.Clone, LineGroupsStructure)
                         _barChart.Axis(2).GridMajor.Line = CType(_lineGroups.Clone, LineGroupsStructure)
@@ -253,7 +253,7 @@ Partial Public NotInheritable Class ParetoFrm
                         _barChart.Axis(2).GridMajor.LineAddEnds = CType(_lineEnds.Clone, LineAddEndsType)
                 End Select
             Case 308
-                Select Case _intValue5
+                Select Case _ghostLinePart
                     Case 0
                         _barChart.Axis(3).GridMinor.Line = CType(_lineGroups.Clone, LineGroupsStructure)
                         _barChart.Axis(2).GridMinor.Line = CType(_lineGroups.Clone, LineGroupsStructure)
@@ -262,7 +262,7 @@ Partial Public NotInheritable Class ParetoFrm
                         _barChart.Axis(2).GridMinor.LineAddEnds = CType(_lineEnds.Clone, LineAddEndsType)
                 End Select
             Case 309
-                Select Case _intValue5
+                Select Case _ghostLinePart
                     Case 0
                         ' GridLine1 and GridLine2 are indexed 1 for steps 309 and 310, and 0 for
                         ' steps 311 and 312.
@@ -271,21 +271,21 @@ Partial Public NotInheritable Class ParetoFrm
                         _barChart.GridLine1(1).LineAddEnds = CType(_lineEnds.Clone, LineAddEndsType)
                 End Select
             Case 310
-                Select Case _intValue5
+                Select Case _ghostLinePart
                     Case 0
                         _barChart.GridLine2(1).Line = CType(_lineGroups.Clone, LineGroupsStructure)
                     Case 1
                         _barChart.GridLine2(1).LineAddEnds = CType(_lineEnds.Clone, LineAddEndsType)
                 End Select
             Case 311
-                Select Case _intValue5
+                Select Case _ghostLinePart
                     Case 0
                         _barChart.GridLine1(0).Line = CType(_lineGroups.Clone, LineGroupsStructure)
                     Case 1
                         _barChart.GridLine1(0).LineAddEnds = CType(_lineEnds.Clone, LineAddEndsType)
                 End Select
             Case 312
-                Select Case _intValue5
+                Select Case _ghostLinePart
                     Case 0
                         _barChart.GridLine2(0).Line = CType(_lineGroups.Clone, LineGroupsStructure)
                     Case 1
@@ -306,7 +306,7 @@ Partial Public NotInheritable Class ParetoFrm
                 _barChart.PlotData.BackgroundFrame = CType(_lineGroups.Clone, LineGroupsStructure)
             Case 333
                 'Pareto ogive line CumLine (line and LineAddEnds)
-                Select Case _intValue5
+                Select Case _ghostLinePart
                     Case 0
                         _barChart.CumLine.Line = CType(_lineGroups.Clone, LineGroupsStructure)
                     Case 1
@@ -314,7 +314,7 @@ Partial Public NotInheritable Class ParetoFrm
                 End Select
             Case 573
                 'Pareto Line Connect between Groups
-                Select Case _intValue5
+                Select Case _ghostLinePart
                     Case 0
                         ' Step 573 restores the same ConnectBetweenMeans line as step 561.
                         _barChart.BarS.ConnectBetweenMeans.Line = CType(_lineGroups.Clone, LineGroupsStructure)
@@ -323,7 +323,7 @@ Partial Public NotInheritable Class ParetoFrm
                 End Select
             Case 557
                 'Pareto Line Border
-                Select Case _intValue5
+                Select Case _ghostLinePart
                     Case 0
                         _barChart.BarS.Border.Line = CType(_lineGroups.Clone, LineGroupsStructure)
                     Case 1
@@ -337,14 +337,14 @@ Partial Public NotInheritable Class ParetoFrm
                 _barChart.BarS.FillGroups = CType(_fillGroups.Clone, FillGroupsStructure)
             Case 561
                 'Line: Connect between groups
-                Select Case _intValue5
+                Select Case _ghostLinePart
                     Case 0
                         _barChart.BarS.ConnectBetweenMeans.Line = CType(_lineGroups.Clone, LineGroupsStructure)
                     Case 1
                         _barChart.BarS.ConnectBetweenMeans.LineAddEnds = CType(_lineEnds.Clone, LineAddEndsType)
                 End Select
             Case 562 'BarS.ConnectWithinMeans
-                Select Case _intValue5
+                Select Case _ghostLinePart
                     Case 0
                         _barChart.BarS.ConnectWithinMeans.Line = CType(_lineGroups.Clone, LineGroupsStructure)
                     Case 1

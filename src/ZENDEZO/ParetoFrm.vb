@@ -679,7 +679,7 @@ Partial Public NotInheritable Class ParetoFrm
 	''' OverflowException instead of wrapping.
 	''' </summary>
 	Friend _doubleValue As Double
-	Friend _intValue5 As Integer
+	Friend _ghostLinePart As Integer
 	Friend _intValue6 As Integer
 	Friend _meta As Reporting.LegendStructures.MetaType
 	Friend _symbolGroups As Reporting.LegendStructures.SymbolGroupsStructure

@@ -257,9 +257,9 @@ Partial Public NotInheritable Class PieChartFrm
                 _pieChart.Meta = CType(_metaType.Clone, MetaType)
 
             Case 301
-                ' _sliceIndex picks the part to reset: 0 is the line style and 1 is the added line
+                ' _ghostLinePart picks the part to reset: 0 is the line style and 1 is the added line
                 ' ends. Any other value leaves the axis unchanged.
-                Select Case _sliceIndex
+                Select Case _ghostLinePart
                     Case 0
                         _pieChart.Axis(0).Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
                     Case 1
@@ -267,7 +267,7 @@ Partial Public NotInheritable Class PieChartFrm
                 End Select
 
             Case 302
-                Select Case _sliceIndex
+                Select Case _ghostLinePart
                     Case 0
                         _pieChart.Axis(1).Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
                     Case 1
@@ -275,7 +275,7 @@ Partial Public NotInheritable Class PieChartFrm
                 End Select
 
             Case 303
-                Select Case _sliceIndex
+                Select Case _ghostLinePart
                     Case 0
                         _pieChart.Axis(2).Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
                     Case 1
@@ -283,7 +283,7 @@ Partial Public NotInheritable Class PieChartFrm
                 End Select
 
             Case 304
-                Select Case _sliceIndex
+                Select Case _ghostLinePart
                     Case 0
                         _pieChart.Axis(3).Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
                     Case 1
@@ -291,7 +291,7 @@ Partial Public NotInheritable Class PieChartFrm
                 End Select
 
             Case 305
-                Select Case _sliceIndex
+                Select Case _ghostLinePart
                     Case 0
                         ' Grid resets apply to both axes of a pair, each getting its own clone so
                         ' the two axes never share one object. Codes 305/306 cover axes 0 and 1,
@@ -304,7 +304,7 @@ Partial Public NotInheritable Class PieChartFrm
                 End Select
 
             Case 306
-                Select Case _sliceIndex
+                Select Case _ghostLinePart
                     Case 0
                         _pieChart.Axis(0).GridMinor.Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
                         _pieChart.Axis(1).GridMinor.Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
@@ -314,7 +314,7 @@ Partial Public NotInheritable Class PieChartFrm
                 End Select
 
             Case 307
-                Select Case _sliceIndex
+                Select Case _ghostLinePart
                     Case 0
                         _pieChart.Axis(3).GridMajor.Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
                         _pieChart.Axis(2).GridMajor.Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
@@ -324,7 +324,7 @@ Partial Public NotInheritable Class PieChartFrm
                 End Select
 
             Case 308
-                Select Case _sliceIndex
+                Select Case _ghostLinePart
                     Case 0
                         _pieChart.Axis(3).GridMinor.Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
                         _pieChart.Axis(2).GridMinor.Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
@@ -334,7 +334,7 @@ Partial Public NotInheritable Class PieChartFrm
                 End Select
 
             Case 309
-                Select Case _sliceIndex
+                Select Case _ghostLinePart
                     Case 0
                         ' Codes 309 and 310 reset slot 1 of GridLine1 and GridLine2. Codes 311 and
                         ' 312 reset slot 0.
@@ -344,7 +344,7 @@ Partial Public NotInheritable Class PieChartFrm
                 End Select
 
             Case 310
-                Select Case _sliceIndex
+                Select Case _ghostLinePart
                     Case 0
                         _pieChart.GridLine2(1).Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
                     Case 1
@@ -352,7 +352,7 @@ Partial Public NotInheritable Class PieChartFrm
                 End Select
 
             Case 311
-                Select Case _sliceIndex
+                Select Case _ghostLinePart
                     Case 0
                         _pieChart.GridLine1(0).Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
                     Case 1
@@ -360,7 +360,7 @@ Partial Public NotInheritable Class PieChartFrm
                 End Select
 
             Case 312
-                Select Case _sliceIndex
+                Select Case _ghostLinePart
                     Case 0
                         _pieChart.GridLine2(0).Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
                     Case 1
@@ -394,7 +394,7 @@ Partial Public NotInheritable Class PieChartFrm
                 _pieChart.SliceFill = CType(_fillGroupsData.Clone, FillGroupsStructure)
 
             Case 802
-                Select Case _sliceIndex
+                Select Case _ghostLinePart
                     Case 0
                         _pieChart.SliceBorder.Line = CType(_lineGroupsData.Clone, LineGroupsStructure)
                     Case 1

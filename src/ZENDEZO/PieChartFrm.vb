@@ -950,7 +950,7 @@ Partial Public NotInheritable Class PieChartFrm
     ''' This defaults to 0, which is also the first valid index. A value of 0 cannot by itself tell
     ''' "nothing chosen yet" apart from "first slice chosen".
     ''' </summary>
-    Friend _sliceIndex As Integer
+    Friend _ghostLinePart As Integer
     Friend _metaType As Reporting.LegendStructures.MetaType
     ''' <summary>
     ''' This starts at False and changes only when code assigns it. Because it is Friend, code

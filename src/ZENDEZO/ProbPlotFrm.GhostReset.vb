@@ -187,10 +187,10 @@ Namespace ZENDEZO
                 Case 233
                     _probPlot.Axis(3).Ref.Format = CType(_numberFormat.Clone, LegendStructures.NumberFormatStructure)
 
-                ' For the line codes, _counter5 selects the part to restore: 0 restores Line and 1
+                ' For the line codes, _ghostLinePart selects the part to restore: 0 restores Line and 1
                 ' restores LineAddEnds. Any other value leaves the element unchanged.
                 Case 301
-                    Select Case _counter5
+                    Select Case _ghostLinePart
                         Case 0
                             _probPlot.Axis(0).Line = CType(_lineGroups.Clone, LegendStructures.LineGroupsStructure)
                         Case 1
@@ -198,14 +198,14 @@ Namespace ZENDEZO
                     End Select
 
                 Case 302
-                    Select Case _counter5
+                    Select Case _ghostLinePart
                         Case 0
                             _probPlot.Axis(1).Line = CType(_lineGroups.Clone, LegendStructures.LineGroupsStructure)
                         Case 1
                             _probPlot.Axis(1).LineAddEnds = CType(_lineAddEnds.Clone, LegendStructures.LineAddEndsType)
                     End Select
                 Case 303
-                    Select Case _counter5
+                    Select Case _ghostLinePart
                         Case 0
                             _probPlot.Axis(2).Line = CType(_lineGroups.Clone, LegendStructures.LineGroupsStructure)
                         Case 1
@@ -213,7 +213,7 @@ Namespace ZENDEZO
                     End Select
 
                 Case 304
-                    Select Case _counter5
+                    Select Case _ghostLinePart
                         Case 0
                             _probPlot.Axis(3).Line = CType(_lineGroups.Clone, LegendStructures.LineGroupsStructure)
                         Case 1
@@ -224,7 +224,7 @@ Namespace ZENDEZO
                 ' cover axes 0 and 1, and codes 307 and 308 cover axes 3 and 2. Clone is called
                 ' once per axis instead of sharing one result.
                 Case 305
-                    Select Case _counter5
+                    Select Case _ghostLinePart
                         Case 0
                             _probPlot.Axis(0).GridMajor.Line = CType(_lineGroups.Clone, LegendStructures.LineGroupsStructure)
                             _probPlot.Axis(1).GridMajor.Line = CType(_lineGroups.Clone, LegendStructures.LineGroupsStructure)
@@ -234,7 +234,7 @@ Namespace ZENDEZO
                     End Select
 
                 Case 306
-                    Select Case _counter5
+                    Select Case _ghostLinePart
                         Case 0
                             _probPlot.Axis(0).GridMinor.Line = CType(_lineGroups.Clone, LegendStructures.LineGroupsStructure)
                             _probPlot.Axis(1).GridMinor.Line = CType(_lineGroups.Clone, LegendStructures.LineGroupsStructure)
@@ -244,7 +244,7 @@ Namespace ZENDEZO
                     End Select
 
                 Case 307
-                    Select Case _counter5
+                    Select Case _ghostLinePart
                         Case 0
                             _probPlot.Axis(3).GridMajor.Line = CType(_lineGroups.Clone, LegendStructures.LineGroupsStructure)
                             _probPlot.Axis(2).GridMajor.Line = CType(_lineGroups.Clone, LegendStructures.LineGroupsStructure)
@@ -254,7 +254,7 @@ Namespace ZENDEZO
                     End Select
 
                 Case 308
-                    Select Case _counter5
+                    Select Case _ghostLinePart
                         Case 0
                             _probPlot.Axis(3).GridMinor.Line = CType(_lineGroups.Clone, LegendStructures.LineGroupsStructure)
                             _probPlot.Axis(2).GridMinor.Line = CType(_lineGroups.Clone, LegendStructures.LineGroupsStructure)
@@ -266,14 +266,14 @@ Namespace ZENDEZO
                 ' Codes 309 and 310 reset slot 1 of GridLine1 and GridLine2, and 311 and 312 reset
                 ' slot 0.
                 Case 309 'QQ 1 line
-                    Select Case _counter5
+                    Select Case _ghostLinePart
                         Case 0
                             _probPlot.GridLine1(1).Line = CType(_lineGroups.Clone, LegendStructures.LineGroupsStructure)
                         Case 1
                             _probPlot.GridLine1(1).LineAddEnds = CType(_lineAddEnds.Clone, LegendStructures.LineAddEndsType)
                     End Select
                 Case 310 'QQ 2line
-                    Select Case _counter5
+                    Select Case _ghostLinePart
                         Case 0
                             _probPlot.GridLine2(1).Line = CType(_lineGroups.Clone, LegendStructures.LineGroupsStructure)
                         Case 1
@@ -281,14 +281,14 @@ Namespace ZENDEZO
                     End Select
 
                 Case 311 'x QQ 1 line
-                    Select Case _counter5
+                    Select Case _ghostLinePart
                         Case 0
                             _probPlot.GridLine1(0).Line = CType(_lineGroups.Clone, LegendStructures.LineGroupsStructure)
                         Case 1
                             _probPlot.GridLine1(0).LineAddEnds = CType(_lineAddEnds.Clone, LegendStructures.LineAddEndsType)
                     End Select
                 Case 312 'x QQ 2line
-                    Select Case _counter5
+                    Select Case _ghostLinePart
                         Case 0
                             _probPlot.GridLine2(0).Line = CType(_lineGroups.Clone, LegendStructures.LineGroupsStructure)
                         Case 1
@@ -345,10 +345,10 @@ Namespace ZENDEZO
                 Case 601 ' Regression Line frame
                     _probPlot.RegLine.Line = CType(_lineGroups.Clone, LegendStructures.LineGroupsStructure)
 
-                ' For ResidLine, _counter5 chooses between Line and LineAddEnds as for the axis
+                ' For ResidLine, _ghostLinePart chooses between Line and LineAddEnds as for the axis
                 ' lines.
                 Case 602
-                    Select Case _counter5
+                    Select Case _ghostLinePart
                         Case 0
                             _probPlot.ResidLine.Line = CType(_lineGroups.Clone, LegendStructures.LineGroupsStructure)
                         Case 1

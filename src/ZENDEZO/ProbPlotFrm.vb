@@ -796,7 +796,7 @@ Partial Public NotInheritable Class ProbPlotFrm
     Friend _counter3 As Integer
     Friend _counter4 As Integer
     Friend _scaleFactor As Double
-    Friend _counter5 As Integer
+    Friend _ghostLinePart As Integer
     Friend _borderBoxPlot As Reporting.LegendStructures.BorderBoxPlotType
     Friend _borderDotPlot As Reporting.LegendStructures.BorderDotPlotType
     Friend _borderDTrace As Reporting.LegendStructures.BorderDTraceType

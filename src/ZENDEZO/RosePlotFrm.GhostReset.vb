@@ -219,38 +219,38 @@ Partial Public NotInheritable Class RosePlotFrm
 
                 'Grid Line Options
             Case 301
-                ' RosePlotMode decides which buffer applies: 0 takes LineGroups and 1 takes
+                ' _ghostLinePart decides which buffer applies: 0 takes LineGroups and 1 takes
                 ' LineAddEnds. Any other value leaves the axis unchanged, but the plot is still
                 ' redrawn.
-                Select Case RosePlotMode
+                Select Case _ghostLinePart
                     Case 0 'Grid Lines
                         _rosePlot.Axis(0).Line = CType(LineGroups.Clone(), LegendStructures.LineGroupsStructure)
                     Case 1 'Line Ends
                         _rosePlot.Axis(0).LineAddEnds = CType(LineAddEnds.Clone(), LegendStructures.LineAddEndsType)
                 End Select
             Case 302
-                Select Case RosePlotMode
+                Select Case _ghostLinePart
                     Case 0 'Grid Lines
                         _rosePlot.Axis(1).Line = CType(LineGroups.Clone(), LegendStructures.LineGroupsStructure)
                     Case 1 'Line Ends
                         _rosePlot.Axis(1).LineAddEnds = CType(LineAddEnds.Clone(), LegendStructures.LineAddEndsType)
                 End Select
             Case 303
-                Select Case RosePlotMode
+                Select Case _ghostLinePart
                     Case 0 'Grid Lines
                         _rosePlot.Axis(2).Line = CType(LineGroups.Clone(), LegendStructures.LineGroupsStructure)
                     Case 1 'Line Ends
                         _rosePlot.Axis(2).LineAddEnds = CType(LineAddEnds.Clone(), LegendStructures.LineAddEndsType)
                 End Select
             Case 304
-                Select Case RosePlotMode
+                Select Case _ghostLinePart
                     Case 0 'Grid Lines
                         _rosePlot.Axis(3).Line = CType(LineGroups.Clone(), LegendStructures.LineGroupsStructure)
                     Case 1 'Line Ends
                         _rosePlot.Axis(3).LineAddEnds = CType(LineAddEnds.Clone(), LegendStructures.LineAddEndsType)
                 End Select
             Case 305
-                Select Case RosePlotMode
+                Select Case _ghostLinePart
                     Case 0 'Grid Lines
                         ' One edit applies to both axes of the pair. Each axis gets its own Clone
                         ' call rather than one shared result. Cases 305 and 306 cover axes 0 and
@@ -262,7 +262,7 @@ Partial Public NotInheritable Class RosePlotFrm
                         _rosePlot.Axis(1).GridMajor.LineAddEnds = CType(LineAddEnds.Clone(), LegendStructures.LineAddEndsType)
                 End Select
             Case 306
-                Select Case RosePlotMode
+                Select Case _ghostLinePart
                     Case 0 'Grid Lines
                         _rosePlot.Axis(0).GridMinor.Line = CType(LineGroups.Clone(), LegendStructures.LineGroupsStructure)
                         _rosePlot.Axis(1).GridMinor.Line = CType(LineGroups.Clone(), LegendStructures.LineGroupsStructure)
@@ -271,7 +271,7 @@ Partial Public NotInheritable Class RosePlotFrm
                         _rosePlot.Axis(1).GridMinor.LineAddEnds = CType(LineAddEnds.Clone(), LegendStructures.LineAddEndsType)
                 End Select
             Case 307
-                Select Case RosePlotMode
+                Select Case _ghostLinePart
                     Case 0 'Grid Lines
                         _rosePlot.Axis(3).GridMajor.Line = CType(LineGroups.Clone(), LegendStructures.LineGroupsStructure)
                         _rosePlot.Axis(2).GridMajor.Line = CType(LineGroups.Clone(), LegendStructures.LineGroupsStructure)
@@ -280,7 +280,7 @@ Partial Public NotInheritable Class RosePlotFrm
                         _rosePlot.Axis(2).GridMajor.LineAddEnds = CType(LineAddEnds.Clone(), LegendStructures.LineAddEndsType)
                 End Select
             Case 308
-                Select Case RosePlotMode
+                Select Case _ghostLinePart
                     Case 0 'Grid Lines
                         _rosePlot.Axis(3).GridMinor.Line = CType(LineGroups.Clone(), LegendStructures.LineGroupsStructure)
                         _rosePlot.Axis(2).GridMinor.Line = CType(LineGroups.Clone(), LegendStructures.LineGroupsStructure)
@@ -289,7 +289,7 @@ Partial Public NotInheritable Class RosePlotFrm
                         _rosePlot.Axis(2).GridMinor.LineAddEnds = CType(LineAddEnds.Clone(), LegendStructures.LineAddEndsType)
                 End Select
             Case 309
-                Select Case RosePlotMode
+                Select Case _ghostLinePart
                     Case 0 'Grid Lines
                         ' Higher case numbers write the lower slot here. 309 and 310 write slot 1,
                         ' and 311 and 312 write slot 0.
@@ -298,21 +298,21 @@ Partial Public NotInheritable Class RosePlotFrm
                         _rosePlot.GridLine1(1).LineAddEnds = CType(LineAddEnds.Clone(), LegendStructures.LineAddEndsType)
                 End Select
             Case 310
-                Select Case RosePlotMode
+                Select Case _ghostLinePart
                     Case 0 'Grid Lines
                         _rosePlot.GridLine2(1).Line = CType(LineGroups.Clone(), LegendStructures.LineGroupsStructure)
                     Case 1 'Line Ends
                         _rosePlot.GridLine2(1).LineAddEnds = CType(LineAddEnds.Clone(), LegendStructures.LineAddEndsType)
                 End Select
             Case 311
-                Select Case RosePlotMode
+                Select Case _ghostLinePart
                     Case 0 'Grid Lines
                         _rosePlot.GridLine1(0).Line = CType(LineGroups.Clone(), LegendStructures.LineGroupsStructure)
                     Case 1 'Line Ends
                         _rosePlot.GridLine1(0).LineAddEnds = CType(LineAddEnds.Clone(), LegendStructures.LineAddEndsType)
                 End Select
             Case 312
-                Select Case RosePlotMode
+                Select Case _ghostLinePart
                     Case 0 'Grid Lines
                         _rosePlot.GridLine2(0).Line = CType(LineGroups.Clone(), LegendStructures.LineGroupsStructure)
                     Case 1 'Line Ends
@@ -320,7 +320,7 @@ Partial Public NotInheritable Class RosePlotFrm
                 End Select
                 'Legend Frame
             Case 319
-                ' Unlike cases 301 to 312, RosePlotMode is not checked, so LineGroups is always
+                ' Unlike cases 301 to 312, _ghostLinePart is not checked, so LineGroups is always
                 ' applied.
                 _rosePlot.Legend.Frame = CType(LineGroups.Clone(), LegendStructures.LineGroupsStructure)
                 ' Frames and Lines

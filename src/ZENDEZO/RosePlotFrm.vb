@@ -721,7 +721,7 @@ Partial Public NotInheritable Class RosePlotFrm
     ''' </summary>
     Friend RosePlotScale As Double
     Friend NumberFormat As LegendStructures.NumberFormatStructure
-    Friend RosePlotMode As Integer
+    Friend _ghostLinePart As Integer
     Friend BoxPlotBorder As LegendStructures.BorderBoxPlotType
     Friend DotPlotBorder As LegendStructures.BorderDotPlotType
     Friend DTraceBorder As LegendStructures.BorderDTraceType

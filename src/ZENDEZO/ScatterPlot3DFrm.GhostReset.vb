@@ -118,10 +118,10 @@ Partial Class ScatterPlot3DFrm
             Case 48
                 Plot.Symbols.Group(_intValue7) = _symbolStructure.Clone()
             Case 49
-                ' _intValue6 says which part of the line was saved: 0 for the line style, 1 for
+                ' _ghostLinePart says which part of the line was saved: 0 for the line style, 1 for
                 ' its end decorations. Any other value restores nothing. The same switch is used
                 ' for every line below that has two parts.
-                Select Case _intValue6
+                Select Case _ghostLinePart
                     Case 0 : Plot.RegLine.Line = _lineGroupsStructure.Clone()
                     Case 1 : Plot.RegLine.LineAddEnds = _lineAddEndsType.Clone()
                 End Select
@@ -220,32 +220,32 @@ Partial Class ScatterPlot3DFrm
 
             'Lines
             Case 300
-                Select Case _intValue6
+                Select Case _ghostLinePart
                     Case 0 : Plot.Line45.Line = _lineGroupsStructure.Clone()
                     Case 1 : Plot.Line45.LineAddEnds = _lineAddEndsType.Clone()
                 End Select
             Case 301
-                Select Case _intValue6
+                Select Case _ghostLinePart
                     Case 0 : Plot.Axis(0).Line = _lineGroupsStructure.Clone()
                     Case 1 : Plot.Axis(0).LineAddEnds = _lineAddEndsType.Clone()
                 End Select
             Case 302
-                Select Case _intValue6
+                Select Case _ghostLinePart
                     Case 0 : Plot.Axis(1).Line = _lineGroupsStructure.Clone()
                     Case 1 : Plot.Axis(1).LineAddEnds = _lineAddEndsType.Clone()
                 End Select
             Case 303
-                Select Case _intValue6
+                Select Case _ghostLinePart
                     Case 0 : Plot.Axis(3).Line = _lineGroupsStructure.Clone()
                     Case 1 : Plot.Axis(3).LineAddEnds = _lineAddEndsType.Clone()
                 End Select
             Case 304
-                Select Case _intValue6
+                Select Case _ghostLinePart
                     Case 0 : Plot.Axis(2).Line = _lineGroupsStructure.Clone()
                     Case 1 : Plot.Axis(2).LineAddEnds = _lineAddEndsType.Clone()
                 End Select
             Case 305
-                Select Case _intValue6
+                Select Case _ghostLinePart
                     ' A grid id covers two axes, Axis(0) and Axis(1) here, and Axis(2) and Axis(3)
                     ' for 307 and 308. Both get the same saved value, so the two grids always come
                     ' back alike.
@@ -253,42 +253,42 @@ Partial Class ScatterPlot3DFrm
                     Case 1 : Plot.Axis(0).GridMajor.LineAddEnds = _lineAddEndsType.Clone() : Plot.Axis(1).GridMajor.LineAddEnds = _lineAddEndsType.Clone()
                 End Select
             Case 306
-                Select Case _intValue6
+                Select Case _ghostLinePart
                     Case 0 : Plot.Axis(0).GridMinor.Line = _lineGroupsStructure.Clone() : Plot.Axis(1).GridMinor.Line = _lineGroupsStructure.Clone()
                     Case 1 : Plot.Axis(0).GridMinor.LineAddEnds = _lineAddEndsType.Clone() : Plot.Axis(1).GridMinor.LineAddEnds = _lineAddEndsType.Clone()
                 End Select
             Case 307
-                Select Case _intValue6
+                Select Case _ghostLinePart
                     Case 0 : Plot.Axis(2).GridMajor.Line = _lineGroupsStructure.Clone() : Plot.Axis(3).GridMajor.Line = _lineGroupsStructure.Clone()
                     Case 1 : Plot.Axis(2).GridMajor.LineAddEnds = _lineAddEndsType.Clone() : Plot.Axis(3).GridMajor.LineAddEnds = _lineAddEndsType.Clone()
                 End Select
             Case 308
-                Select Case _intValue6
+                Select Case _ghostLinePart
                     Case 0 : Plot.Axis(2).GridMinor.Line = _lineGroupsStructure.Clone() : Plot.Axis(3).GridMinor.Line = _lineGroupsStructure.Clone()
                     Case 1 : Plot.Axis(2).GridMinor.LineAddEnds = _lineAddEndsType.Clone() : Plot.Axis(3).GridMinor.LineAddEnds = _lineAddEndsType.Clone()
                 End Select
             Case 309
-                Select Case _intValue6
+                Select Case _ghostLinePart
                     Case 0 : Plot.Axis(4).Line = _lineGroupsStructure.Clone()
                     Case 1 : Plot.Axis(4).LineAddEnds = _lineAddEndsType.Clone()
                 End Select
             Case 310
-                Select Case _intValue6
+                Select Case _ghostLinePart
                     Case 0 : Plot.Axis(4).GridMajor.Line = _lineGroupsStructure.Clone()
                     Case 1 : Plot.Axis(4).GridMajor.LineAddEnds = _lineAddEndsType.Clone()
                 End Select
             Case 311
-                Select Case _intValue6
+                Select Case _ghostLinePart
                     Case 0 : Plot.Axis(4).GridMinor.Line = _lineGroupsStructure.Clone()
                     Case 1 : Plot.Axis(4).GridMinor.LineAddEnds = _lineAddEndsType.Clone()
                 End Select
             Case 317
-                Select Case _intValue6
+                Select Case _ghostLinePart
                     Case 0 : Plot.DataLine(0).Line = _lineGroupsStructure.Clone()
                     Case 1 : Plot.DataLine(0).LineAddEnds = _lineAddEndsType.Clone()
                 End Select
             Case 318
-                Select Case _intValue6
+                Select Case _ghostLinePart
                     Case 0 : Plot.DataLine(1).Line = _lineGroupsStructure.Clone()
                     Case 1 : Plot.DataLine(1).LineAddEnds = _lineAddEndsType.Clone()
                 End Select
@@ -298,22 +298,22 @@ Partial Class ScatterPlot3DFrm
             Case 320 : Plot.Line(GetCheckedListBoxNc5().SelectedIndex + 1).Line = _lineGroupsStructure.Clone()
             Case 321 : Plot.Labs.Comments(GetCheckedListBoxNc7().SelectedIndex + 1) = _textLineStructure.Clone()
             Case 322
-                Select Case _intValue6
+                Select Case _ghostLinePart
                     Case 0 : Plot.DataLine(3).Line = _lineGroupsStructure.Clone()
                     Case 1 : Plot.DataLine(3).LineAddEnds = _lineAddEndsType.Clone()
                 End Select
             Case 323
-                Select Case _intValue6
+                Select Case _ghostLinePart
                     Case 0 : Plot.DataLine(2).Line = _lineGroupsStructure.Clone()
                     Case 1 : Plot.DataLine(2).LineAddEnds = _lineAddEndsType.Clone()
                 End Select
             Case 324
-                Select Case _intValue6
+                Select Case _ghostLinePart
                     Case 0 : Plot.DataLine(4).Line = _lineGroupsStructure.Clone()
                     Case 1 : Plot.DataLine(4).LineAddEnds = _lineAddEndsType.Clone()
                 End Select
             Case 325
-                Select Case _intValue6
+                Select Case _ghostLinePart
                     Case 0 : Plot.DataLine(5).Line = _lineGroupsStructure.Clone()
                     Case 1 : Plot.DataLine(5).LineAddEnds = _lineAddEndsType.Clone()
                 End Select
@@ -331,11 +331,11 @@ Partial Class ScatterPlot3DFrm
             ' This replaces every symbol group at once, including any single group restored by id
             ' 47 or 48.
             Case 600 : Plot.Symbols = _symbolGroupsStructure.Clone()
-            ' Unlike id 49, this restores only RegLine.Line and ignores _intValue6, so a saved
+            ' Unlike id 49, this restores only RegLine.Line and ignores _ghostLinePart, so a saved
             ' LineAddEnds is not used here.
             Case 601 : Plot.RegLine.Line = _lineGroupsStructure.Clone()
             Case 602
-                Select Case _intValue6
+                Select Case _ghostLinePart
                     Case 0 : Plot.ResidLine.Line = _lineGroupsStructure.Clone()
                     Case 1 : Plot.ResidLine.LineAddEnds = _lineAddEndsType.Clone()
                 End Select
@@ -347,17 +347,17 @@ Partial Class ScatterPlot3DFrm
             Case 608 : Plot.Spline.Line = _lineGroupsStructure.Clone()
             Case 609 : Plot.ConnLine.Line = _lineGroupsStructure.Clone()
             Case 610
-                Select Case _intValue6
+                Select Case _ghostLinePart
                     Case 0 : Plot.MeanPlaneXLine.Line = _lineGroupsStructure.Clone()
                     Case 1 : Plot.MeanPlaneXLine.LineAddEnds = _lineAddEndsType.Clone()
                 End Select
             Case 611
-                Select Case _intValue6
+                Select Case _ghostLinePart
                     Case 0 : Plot.MeanPlaneYLine.Line = _lineGroupsStructure.Clone()
                     Case 1 : Plot.MeanPlaneYLine.LineAddEnds = _lineAddEndsType.Clone()
                 End Select
             Case 618
-                Select Case _intValue6
+                Select Case _ghostLinePart
                     Case 0 : Plot.MeanPlaneZLine.Line = _lineGroupsStructure.Clone()
                     Case 1 : Plot.MeanPlaneZLine.LineAddEnds = _lineAddEndsType.Clone()
                 End Select

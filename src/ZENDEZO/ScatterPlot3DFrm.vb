@@ -1097,7 +1097,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
     Friend _lineGroupsStructure As LineGroupsStructure
     Friend _lineAddEndsType As LineAddEndsType
     Friend _barType As BarType
-    Friend _intValue6 As Integer
+    Friend _ghostLinePart As Integer
     Friend _numberFormatStructure As NumberFormatStructure
     ''' <summary>
     ''' A Friend Boolean, so code elsewhere in the assembly can flip it while this form is running.

@@ -1059,7 +1059,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
     Friend _intFieldH As Integer
     Friend _intFieldI As Integer
     Friend _doubleFieldA As Double
-    Friend _intFieldJ As Integer
+    Friend _ghostLinePart As Integer
     Friend _borderBoxPlot As Reporting.LegendStructures.BorderBoxPlotType
     Friend _borderDotPlot As Reporting.LegendStructures.BorderDotPlotType
     Friend _borderDTrace As Reporting.LegendStructures.BorderDTraceType

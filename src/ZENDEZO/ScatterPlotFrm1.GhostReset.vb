@@ -164,7 +164,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 _scatterPlot.Symbols.Group(_intFieldK) = CType(_symbolData.Clone, SymbolStructure)
             Case 49
                 'Regression Line
-                Select Case _intFieldJ
+                Select Case _ghostLinePart
                     Case 0
                         'Line1
                         _scatterPlot.RegLine.Line = CType(_lineGroups.Clone, LineGroupsStructure)
@@ -312,7 +312,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 _scatterPlot.Axis(3).Ref.Format = CType(_numberFormat.Clone, NumberFormatStructure)
             Case 300
                 '45 Degree Line
-                Select Case _intFieldJ
+                Select Case _ghostLinePart
                     Case 0
                         'Line1
                         _scatterPlot.Line45.Line = CType(_lineGroups.Clone, LineGroupsStructure)
@@ -322,7 +322,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 End Select
             Case 301
                 'Axis 1 Line
-                Select Case _intFieldJ
+                Select Case _ghostLinePart
                     Case 0
                         'Line1 
                         _scatterPlot.Axis(0).Line = CType(_lineGroups.Clone, LineGroupsStructure)
@@ -332,7 +332,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 End Select
             Case 302
                 'Axis 2 Line
-                Select Case _intFieldJ
+                Select Case _ghostLinePart
                     Case 0
                         'Line1 
                         _scatterPlot.Axis(1).Line = CType(_lineGroups.Clone, LineGroupsStructure)
@@ -342,7 +342,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 End Select
             Case 303
                 'Axis 3 Line
-                Select Case _intFieldJ
+                Select Case _ghostLinePart
                     Case 0
                         'Line1
                         _scatterPlot.Axis(2).Line = CType(_lineGroups.Clone, LineGroupsStructure)
@@ -352,7 +352,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 End Select
             Case 304
                 'Axis 4 Line
-                Select Case _intFieldJ
+                Select Case _ghostLinePart
                     Case 0
                         'Line1 
                         _scatterPlot.Axis(3).Line = CType(_lineGroups.Clone, LineGroupsStructure)
@@ -365,7 +365,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
             ' than one result being assigned to both.
             Case 305
                 'Major grid lines at 0, 1
-                Select Case _intFieldJ
+                Select Case _ghostLinePart
                     Case 0
                         'Line1
                         _scatterPlot.Axis(0).GridMajor.Line = CType(_lineGroups.Clone, LineGroupsStructure)
@@ -377,7 +377,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 End Select
             Case 306
                 'Minor grid lines at 0, 1
-                Select Case _intFieldJ
+                Select Case _ghostLinePart
                     Case 0
                         'Line1
                         _scatterPlot.Axis(0).GridMinor.Line = CType(_lineGroups.Clone, LineGroupsStructure)
@@ -389,7 +389,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 End Select
             Case 307
                 'Major grid lines at 2,3
-                Select Case _intFieldJ
+                Select Case _ghostLinePart
                     Case 0
                         'Line1
                         _scatterPlot.Axis(3).GridMajor.Line = CType(_lineGroups.Clone, LineGroupsStructure)
@@ -401,7 +401,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 End Select
             Case 308
                 'Minor grid lines at 2, 3
-                Select Case _intFieldJ
+                Select Case _ghostLinePart
                     Case 0
                         'Line1
                         _scatterPlot.Axis(3).GridMinor.Line = CType(_lineGroups.Clone, LineGroupsStructure)
@@ -415,7 +415,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
             ' GridLine1(0); 310 and 312 do the same for GridLine2.
             Case 309
                 'Scatterplot Grid Lines
-                Select Case _intFieldJ
+                Select Case _ghostLinePart
                     Case 0
                         'Line1
                         _scatterPlot.GridLine1(1).Line = CType(_lineGroups.Clone, LineGroupsStructure)
@@ -425,7 +425,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 End Select
             Case 310
                 'Scatterplot Grid Lines
-                Select Case _intFieldJ
+                Select Case _ghostLinePart
                     Case 0
                         'Line1
                         _scatterPlot.GridLine2(1).Line = CType(_lineGroups.Clone, LineGroupsStructure)
@@ -435,7 +435,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 End Select
             Case 311
                 'Scatterplot Grid Lines
-                Select Case _intFieldJ
+                Select Case _ghostLinePart
                     Case 0
                         'Line1
                         _scatterPlot.GridLine1(0).Line = CType(_lineGroups.Clone, LineGroupsStructure)
@@ -445,7 +445,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 End Select
             Case 312
                 'Scatterplot Grid Lines
-                Select Case _intFieldJ
+                Select Case _ghostLinePart
                     Case 0
                         'Line1
                         _scatterPlot.GridLine2(0).Line = CType(_lineGroups.Clone, LineGroupsStructure)
@@ -470,7 +470,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 _scatterPlot.BorderDotHort = CType(_borderDotPlot.Clone, BorderDotPlotType)
             Case 317
                 'Line1
-                Select Case _intFieldJ
+                Select Case _ghostLinePart
                     Case 0
                         'Line1
                         _scatterPlot.DataLine(0).Line = CType(_lineGroups.Clone, LineGroupsStructure)
@@ -480,7 +480,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 End Select
             Case 318
                 'Line2
-                Select Case _intFieldJ
+                Select Case _ghostLinePart
                     Case 0
                         'Line1
                         _scatterPlot.DataLine(1).Line = CType(_lineGroups.Clone, LineGroupsStructure)
@@ -502,7 +502,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 _scatterPlot.Labs.Comments(1 + ColorListBox.SelectedIndex) = CType(_textLineData.Clone, TextLineStructure)
             Case 322
                 'Line3
-                Select Case _intFieldJ
+                Select Case _ghostLinePart
                     Case 0
                         'Line1
                         _scatterPlot.DataLine(2).Line = CType(_lineGroups.Clone, LineGroupsStructure)
@@ -512,7 +512,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 End Select
             Case 323
                 'Line4
-                Select Case _intFieldJ
+                Select Case _ghostLinePart
                     Case 0
                         'Line1
                         _scatterPlot.DataLine(3).Line = CType(_lineGroups.Clone, LineGroupsStructure)
@@ -552,13 +552,13 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                     'Symbols
                 _scatterPlot.Symbols = CType(_symbolGroups.Clone, SymbolGroupsStructure)
             ' Only Line is put back here and LineAddEnds is left as it is. Code 49 can restore
-            ' either part through _intFieldJ.
+            ' either part through _ghostLinePart.
             Case 601
                     'regression Line
                 _scatterPlot.RegLine.Line = CType(_lineGroups.Clone, LineGroupsStructure)
             Case 602
                     'Resid Line
-                Select Case _intFieldJ
+                Select Case _ghostLinePart
                     Case 0
                         'Line1
                         _scatterPlot.ResidLine.Line = CType(_lineGroups.Clone, LineGroupsStructure)
@@ -589,7 +589,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 _scatterPlot.ConnLine.Line = CType(_lineGroups.Clone, LineGroupsStructure)
             Case 610
                     'Mean line Vert
-                Select Case _intFieldJ
+                Select Case _ghostLinePart
                     Case 0
                         'Line1
                         _scatterPlot.MeanLineVert.Line = CType(_lineGroups.Clone, LineGroupsStructure)
@@ -599,7 +599,7 @@ Partial Public NotInheritable Class ScatterPlotFrm1
                 End Select
             Case 611
                         'Mean line Horizontal
-                Select Case _intFieldJ
+                Select Case _ghostLinePart
                     Case 0
                         'Line1
                         _scatterPlot.MeanLineHort.Line = CType(_lineGroups.Clone, LineGroupsStructure)

@@ -209,32 +209,32 @@ Partial Public Class SurfacePlot3DFrm
 				SurfacePlot.Axis(2).Ref.Format = CType(_numberFormat.Clone(), LegendStructures.NumberFormatStructure)
 			Case 234
 				SurfacePlot.Axis(4).Ref.Format = CType(_numberFormat.Clone(), LegendStructures.NumberFormatStructure)
-			' In the 301-311 cases, _numberDecimals chooses which part of the line edit is
+			' In the 301-311 cases, _ghostLinePart chooses which part of the line edit is
 			' applied. 0 applies the line groups and 1 applies the line ends. Any other value
 			' leaves the axis unchanged.
 			Case 301
-				Select Case _numberDecimals
+				Select Case _ghostLinePart
 					Case 0
 						SurfacePlot.Axis(0).Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 					Case 1
 						SurfacePlot.Axis(0).LineAddEnds = CType(_lineEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 302
-				Select Case _numberDecimals
+				Select Case _ghostLinePart
 					Case 0
 						SurfacePlot.Axis(1).Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 					Case 1
 						SurfacePlot.Axis(1).LineAddEnds = CType(_lineEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 303
-				Select Case _numberDecimals
+				Select Case _ghostLinePart
 					Case 0
 						SurfacePlot.Axis(3).Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 					Case 1
 						SurfacePlot.Axis(3).LineAddEnds = CType(_lineEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 304
-				Select Case _numberDecimals
+				Select Case _ghostLinePart
 					Case 0
 						SurfacePlot.Axis(2).Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 					Case 1
@@ -243,7 +243,7 @@ Partial Public Class SurfacePlot3DFrm
 			' One grid edit sets both Axis(0) and Axis(1). Clone is called once per axis, so each
 			' axis is assigned its own result.
 			Case 305
-				Select Case _numberDecimals
+				Select Case _ghostLinePart
 					Case 0
 						SurfacePlot.Axis(0).GridMajor.Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 						SurfacePlot.Axis(1).GridMajor.Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
@@ -252,7 +252,7 @@ Partial Public Class SurfacePlot3DFrm
 						SurfacePlot.Axis(1).GridMajor.LineAddEnds = CType(_lineEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 306
-				Select Case _numberDecimals
+				Select Case _ghostLinePart
 					Case 0
 						SurfacePlot.Axis(0).GridMinor.Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 						SurfacePlot.Axis(1).GridMinor.Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
@@ -263,7 +263,7 @@ Partial Public Class SurfacePlot3DFrm
 			' Grid edits for Axis(2) and Axis(3) are applied as a pair, and only Axis(4) has
 			' separate grid ids (310, 311).
 			Case 307
-				Select Case _numberDecimals
+				Select Case _ghostLinePart
 					Case 0
 						SurfacePlot.Axis(2).GridMajor.Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 						SurfacePlot.Axis(3).GridMajor.Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
@@ -272,7 +272,7 @@ Partial Public Class SurfacePlot3DFrm
 						SurfacePlot.Axis(3).GridMajor.LineAddEnds = CType(_lineEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 308
-				Select Case _numberDecimals
+				Select Case _ghostLinePart
 					Case 0
 						SurfacePlot.Axis(2).GridMinor.Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 						SurfacePlot.Axis(3).GridMinor.Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
@@ -281,21 +281,21 @@ Partial Public Class SurfacePlot3DFrm
 						SurfacePlot.Axis(3).GridMinor.LineAddEnds = CType(_lineEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 309
-				Select Case _numberDecimals
+				Select Case _ghostLinePart
 					Case 0
 						SurfacePlot.Axis(4).Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 					Case 1
 						SurfacePlot.Axis(4).LineAddEnds = CType(_lineEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 310
-				Select Case _numberDecimals
+				Select Case _ghostLinePart
 					Case 0
 						SurfacePlot.Axis(4).GridMajor.Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 					Case 1
 						SurfacePlot.Axis(4).GridMajor.LineAddEnds = CType(_lineEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 311
-				Select Case _numberDecimals
+				Select Case _ghostLinePart
 					Case 0
 						SurfacePlot.Axis(4).GridMinor.Line = CType(_lineGroups.Clone(), LegendStructures.LineGroupsStructure)
 					Case 1

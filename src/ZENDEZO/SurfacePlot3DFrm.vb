@@ -812,7 +812,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
     ''' <summary>
     ''' Starts at 0 until it is assigned.
     ''' </summary>
-    Friend _numberDecimals As Integer
+    Friend _ghostLinePart As Integer
     Friend _numberFormat As Reporting.LegendStructures.NumberFormatStructure
     ''' <summary>
     ''' Starts False, and stays False until code in the assembly sets it.

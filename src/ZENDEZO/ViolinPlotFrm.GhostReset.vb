@@ -234,10 +234,10 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 _violinPlot.Meta = CType(_metaParms.Clone(), MetaType)
 
             Case 301
-                ' In every line case, _plotCount picks the part to reset. A value of 0 resets the
+                ' In every line case, _ghostLinePart picks the part to reset. A value of 0 resets the
                 ' line style and 1 resets the line ends. Any other value leaves the element
                 ' unchanged, but the plot is still redrawn.
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.Axis(0).Line = CType(LineGroupsParms.Clone(), LineGroupsStructure)
                     Case 1
@@ -246,7 +246,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 302
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.Axis(1).Line = CType(LineGroupsParms.Clone(), LineGroupsStructure)
                     Case 1
@@ -255,7 +255,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 303
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.Axis(2).Line = CType(LineGroupsParms.Clone(), LineGroupsStructure)
                     Case 1
@@ -264,7 +264,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 304
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.Axis(3).Line = CType(LineGroupsParms.Clone(), LineGroupsStructure)
                     Case 1
@@ -273,7 +273,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 305
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         ' Each axis gets the result of its own Clone() call, not one result shared
                         ' between the two axes.
@@ -287,7 +287,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 306
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.Axis(0).GridMinor.Line = CType(LineGroupsParms.Clone(), LineGroupsStructure)
                         _violinPlot.Axis(1).GridMinor.Line = CType(LineGroupsParms.Clone(), LineGroupsStructure)
@@ -299,7 +299,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 307
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         ' Steps 307 and 308 reset grids on axes 3 and 2. The two assignments touch
                         ' separate axes, so their order does not change the outcome.
@@ -313,7 +313,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 308
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.Axis(3).GridMinor.Line = CType(LineGroupsParms.Clone(), LineGroupsStructure)
                         _violinPlot.Axis(2).GridMinor.Line = CType(LineGroupsParms.Clone(), LineGroupsStructure)
@@ -325,7 +325,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 309
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         ' Steps 309 to 312 run GridLine1(1), GridLine2(1), GridLine1(0),
                         ' GridLine2(0). The index 1 entries come first.
@@ -336,7 +336,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 310
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.GridLine2(1).Line = CType(LineGroupsParms.Clone(), LineGroupsStructure)
                     Case 1
@@ -345,7 +345,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 311
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.GridLine1(0).Line = CType(LineGroupsParms.Clone(), LineGroupsStructure)
                     Case 1
@@ -354,7 +354,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 312
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.GridLine2(0).Line = CType(LineGroupsParms.Clone(), LineGroupsStructure)
                     Case 1
@@ -363,9 +363,9 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 313
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
-                        ' The legend frame ignores _plotCount and always takes the line style
+                        ' The legend frame ignores _ghostLinePart and always takes the line style
                         ' only.
                         _violinPlot.Grid75.Line = CType(LineGroupsParms.Clone(), LineGroupsStructure)
                     Case 1
@@ -374,7 +374,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 314
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.Grid50.Line = CType(LineGroupsParms.Clone(), LineGroupsStructure)
                     Case 1
@@ -383,7 +383,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 315
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.Grid25.Line = CType(LineGroupsParms.Clone(), LineGroupsStructure)
                     Case 1
@@ -412,7 +412,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 _violinPlot.DataLabel = CType(TextLineParms.Clone(), TextLineStructure)
 
             Case 501
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.Box.Side(0).BorderLine.Line = CType(LineGroupsParms.Clone(),
                                                                                   LineGroupsStructure)
@@ -431,7 +431,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                                                                        FillGroupsStructure)
 
             Case 504
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.MedianLine.Line = CType(LineGroupsParms.Clone(),
                                                                        LineGroupsStructure)
@@ -446,7 +446,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 _violinPlot.MedianSymbols = CType(_symbolGroups.Clone(), SymbolGroupsStructure)
 
             Case 507
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.Box.Side(0).Whisker.Line = CType(LineGroupsParms.Clone(),
                                                                        LineGroupsStructure)
@@ -456,7 +456,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 508
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.Box.Side(0).Crossbar.Line = CType(LineGroupsParms.Clone(),
                                                                        LineGroupsStructure)
@@ -466,7 +466,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 509
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.Box.Side(1).Whisker.Line = CType(LineGroupsParms.Clone(),
                                                                        LineGroupsStructure)
@@ -476,7 +476,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 510
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.Box.Side(1).Crossbar.Line = CType(LineGroupsParms.Clone(),
                                                                        LineGroupsStructure)
@@ -499,7 +499,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                                                                     SymbolGroupsStructure)
 
             Case 515
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.Box.Side(1).BorderLine.Line = CType(LineGroupsParms.Clone(),
                                                                                   LineGroupsStructure)
@@ -509,7 +509,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 520
-                ' Steps 520 to 525 reset only the line style and do not look at _plotCount. The
+                ' Steps 520 to 525 reset only the line style and do not look at _ghostLinePart. The
                 ' line ends for these parts are only reset through steps 501, 507 to 510 and 515.
                 _violinPlot.Box.Side(0).BorderLine.Line = CType(LineGroupsParms.Clone(), LineGroupsStructure)
             Case 521
@@ -527,7 +527,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 _violinPlot.DotPlot = CType(_symbolGroups.Clone(), SymbolGroupsStructure)
 
             Case 570
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         ' Steps 570, 571 and 572 do the same as steps 530, 531 and 532. Step 573
                         ' does the same as step 561. A change to one of a pair should be made to
@@ -538,7 +538,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 571
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.Box.ConnectBetween50.Line = CType(LineGroupsParms.Clone(), LineGroupsStructure)
                     Case 1
@@ -546,7 +546,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 572
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.Box.Side(1).ConnectBetween.Line = CType(LineGroupsParms.Clone(), LineGroupsStructure)
                     Case 1
@@ -554,7 +554,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 573
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.Box.ConnectBetweenMeans.Line = CType(LineGroupsParms.Clone(), LineGroupsStructure)
                     Case 1
@@ -562,7 +562,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 530
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.Box.Side(0).ConnectBetween.Line = CType(LineGroupsParms.Clone(), LineGroupsStructure)
                     Case 1
@@ -570,7 +570,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 531
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.Box.ConnectBetween50.Line = CType(LineGroupsParms.Clone(), LineGroupsStructure)
                     Case 1
@@ -578,7 +578,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 532
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.Box.Side(1).ConnectBetween.Line = CType(LineGroupsParms.Clone(), LineGroupsStructure)
                     Case 1
@@ -586,7 +586,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 533
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         ' Steps 533 to 535 reset the within-group connecting lines. Side 0 and
                         ' side 1 are indexed separately, and step 534 resets the shared 50 line.
@@ -596,7 +596,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 534
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.Box.ConnectWithin50.Line = CType(LineGroupsParms.Clone(), LineGroupsStructure)
                     Case 1
@@ -604,7 +604,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 535
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.Box.Side(1).ConnectWithin.Line = CType(LineGroupsParms.Clone(), LineGroupsStructure)
                     Case 1
@@ -617,7 +617,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 _violinPlot.HP.Histo.FillG = CType(FillGroupsParms.Clone(), FillGroupsStructure)
 
             Case 538
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.Density.Border.Line = CType(LineGroupsParms.Clone(), LineGroupsStructure)
                     Case 1
@@ -625,7 +625,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 539
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.HP.Histo.Border.Line = CType(LineGroupsParms.Clone(), LineGroupsStructure)
                     Case 1
@@ -641,7 +641,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                                         CType(FillGroupsParms.Clone(), FillGroupsStructure)
 
             Case 556
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.PTile.OutLine.Line = CType(LineGroupsParms.Clone(), LineGroupsStructure)
                     Case 1
@@ -649,7 +649,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 557
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.ErrBar.Border.Line = CType(LineGroupsParms.Clone(),
                                                                         LineGroupsStructure)
@@ -659,7 +659,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 558
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.ErrBar.Line.Line = CType(LineGroupsParms.Clone(),
                                                                        LineGroupsStructure)
@@ -678,7 +678,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 _violinPlot.ErrBar.Fill = CType(FillGroupsParms.Clone(), FillGroupsStructure)
 
             Case 561
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.Box.ConnectBetweenMeans.Line = CType(LineGroupsParms.Clone(), LineGroupsStructure)
                     Case 1
@@ -686,7 +686,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
                 End Select
 
             Case 562
-                Select Case _plotCount
+                Select Case _ghostLinePart
                     Case 0
                         _violinPlot.Box.ConnectWithinMeans.Line = CType(LineGroupsParms.Clone(), LineGroupsStructure)
                     Case 1

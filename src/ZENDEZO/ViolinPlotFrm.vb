@@ -1254,7 +1254,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
     ''' the bad value flows on silently.
     ''' </summary>
     Friend _jitterWidth As Double
-    Friend _plotCount As Integer
+    Friend _ghostLinePart As Integer
     Friend BoxPlotBorder As BorderBoxPlotType
     Friend DotPlotBorder As BorderDotPlotType
     Friend TrendBorder As BorderDTraceType
