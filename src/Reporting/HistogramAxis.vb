@@ -145,10 +145,10 @@ Partial Module HistogramAxis
             frm._ghostLinePart = 0
             frm._axisParmsFirst = firstAxis.Clone
             frm._axisParmsSecond = secondAxis.Clone
-            frm._intSetting7 = setting7
-            frm._intSetting8 = setting8
-            frm._intSetting9 = setting9
-            frm._intSetting10 = setting10
+            frm._binBndSkipCount = setting7
+            frm._binBndSkipType = setting8
+            frm._binMidSkipCount = setting9
+            frm._binMidSkipType = setting10
 
             ' GhostReset runs after all settings and both axis copies are assigned.
             frm.GhostReset()

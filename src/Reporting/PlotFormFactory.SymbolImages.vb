@@ -103,10 +103,10 @@ Partial Module PlotFormFactory
                     Dim frm As HistogramFrm = My.Forms.HistogramFrm
 
                     frm._ghostLinePart = 0
-                    frm._intSetting7 = nReportID
-                    frm._intSetting8 = nAnalysisNumber
-                    frm._intSetting9 = nProjectID
-                    frm._intSetting10 = nMacroID
+                    frm._binBndSkipCount = nReportID
+                    frm._binBndSkipType = nAnalysisNumber
+                    frm._binMidSkipCount = nProjectID
+                    frm._binMidSkipType = nMacroID
                     frm._doubleSetting1 = nScriptFileID
                     frm.GhostReset()
 

@@ -182,12 +182,12 @@ Partial Class HistogramFrm
             Case GhostActions_Enum.BINLIMITSPANEL
                 Me._histogram.Axis(2) = Me._axisParmsFirst.Clone
                 Me._histogram.Axis(3) = Me._axisParmsSecond.Clone
-                ' _intSetting7 to _intSetting10 hold, in that order, the boundary skip count,
+                ' _binBndSkipCount to _binMidSkipType hold, in that order, the boundary skip count,
                 ' boundary skip type, midpoint skip count and midpoint skip type.
-                Me._histogram.HistoParameters.BinBndSkipCount = Me._intSetting7
-                Me._histogram.HistoParameters.BinBndSkipType = Me._intSetting8
-                Me._histogram.HistoParameters.BinMidSkipCount = Me._intSetting9
-                Me._histogram.HistoParameters.BinMidSkipType = Me._intSetting10
+                Me._histogram.HistoParameters.BinBndSkipCount = Me._binBndSkipCount
+                Me._histogram.HistoParameters.BinBndSkipType = Me._binBndSkipType
+                Me._histogram.HistoParameters.BinMidSkipCount = Me._binMidSkipCount
+                Me._histogram.HistoParameters.BinMidSkipType = Me._binMidSkipType
             ' Replaces axes 0 and 1 whole, including their labels, ticks, formats and lines. Any
             ' per-part change made to those axes since they were saved is discarded as well.
             Case GhostActions_Enum.AXISPANEL1

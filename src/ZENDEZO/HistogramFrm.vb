@@ -674,10 +674,10 @@ Partial Public NotInheritable Class HistogramFrm
     Friend _lineGroupsStructure As Reporting.LegendStructures.LineGroupsStructure
     Friend _lineAddEndsType As Reporting.LegendStructures.LineAddEndsType
     Friend _barType As Reporting.LegendStructures.BarType
-    Friend _intSetting7 As Integer
-    Friend _intSetting8 As Integer
-    Friend _intSetting9 As Integer
-    Friend _intSetting10 As Integer
+    Friend _binBndSkipCount As Integer
+    Friend _binBndSkipType As Integer
+    Friend _binMidSkipCount As Integer
+    Friend _binMidSkipType As Integer
     ''' <summary>
     ''' A Double can hold NaN and the infinities. NaN compares False against every value, including
     ''' itself, so a range test written with &lt; and &gt; lets NaN through unless Double.IsNaN is
