@@ -97,9 +97,9 @@ Namespace ZENDEZO
             Dim heading As String = ""
 
             If Not _eventsWired Then
-                _intValue15 = ImageFactory.ScaleX(MainSplitter.SplitterDistance)
-                _intValue14 = _intValue15
-                MainSplitter.SplitterDistance = _intValue15
+                _defaultSplitterDistance = ImageFactory.ScaleX(MainSplitter.SplitterDistance)
+                _savedSplitterDistance = _defaultSplitterDistance
+                MainSplitter.SplitterDistance = _defaultSplitterDistance
                 MainSplitter.IsSplitterFixed = False
 
             End If
@@ -124,11 +124,11 @@ Namespace ZENDEZO
 
 
             ' This block runs only on the first load and overrides the distance set above.
-            ' _intValue15 becomes the upper limit that OnSplitterMoved enforces.
+            ' _defaultSplitterDistance becomes the upper limit that OnSplitterMoved enforces.
             If Not _eventsWired Then
-                _intValue15 = ImageFactory.ScaleX(610)
-                _intValue14 = _intValue15
-                MainSplitter.SplitterDistance = _intValue15
+                _defaultSplitterDistance = ImageFactory.ScaleX(610)
+                _savedSplitterDistance = _defaultSplitterDistance
+                MainSplitter.SplitterDistance = _defaultSplitterDistance
                 DetailSplitter.SplitterDistance = ImageFactory.ScaleX(117)
                 MainSplitter.IsSplitterFixed = False
                 DetailSplitter.IsSplitterFixed = True
@@ -214,7 +214,7 @@ Namespace ZENDEZO
         ''' </summary>
         Private Sub RefreshPanels(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
 
-            Call ChartHelpers.SetSplitPanelCollapse(_intValue14, MainSplitter)
+            Call ChartHelpers.SetSplitPanelCollapse(_savedSplitterDistance, MainSplitter)
 
             Call ChartHelpers.UpdateSplitFixedPanel(MainSplit)
 
@@ -224,22 +224,22 @@ Namespace ZENDEZO
 
 
         ''' <summary>
-        ''' Dragging MainSplitter past _intValue15 (ScaleX(610) from the load) snaps it back to that
-        ''' value. The result is kept in _intValue14 so Resize can reapply it.
+        ''' Dragging MainSplitter past _defaultSplitterDistance (ScaleX(610) from the load) snaps it back to that
+        ''' value. The result is kept in _savedSplitterDistance so Resize can reapply it.
         ''' </summary>
         Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As System.Windows.Forms.SplitterEventArgs) Handles MainSplitter.SplitterMoved
             If Not _eventsWired Then Exit Sub
 
 
-            If MainSplitter.SplitterDistance > _intValue15 Then
+            If MainSplitter.SplitterDistance > _defaultSplitterDistance Then
 
-                MainSplitter.SplitterDistance = _intValue15
+                MainSplitter.SplitterDistance = _defaultSplitterDistance
 
             End If
 
-            _intValue14 = MainSplitter.SplitterDistance
+            _savedSplitterDistance = MainSplitter.SplitterDistance
 
-            Call ChartHelpers.SetSplitPanelCollapse(_intValue14, MainSplitter)
+            Call ChartHelpers.SetSplitPanelCollapse(_savedSplitterDistance, MainSplitter)
 
 
             Exit Sub

@@ -713,8 +713,8 @@ Partial Public NotInheritable Class ParetoFrm
 	Private _intValue13 As Integer
 	Private _intArray3 As Integer()
 	Private _intArray4 As Integer()
-	Private _intValue14 As Integer
-	Private _intValue15 As Integer
+	Private _savedSplitterDistance As Integer
+	Private _defaultSplitterDistance As Integer
 	Private _caption As String
 	''' <summary>
 	''' A TabPage removed from its TabControl is still referenced here. Its Parent then becomes

@@ -93,10 +93,10 @@ Partial Public NotInheritable Class ProbPlotFrm
     ImageFactory.FormSetup(Me, 957, 790, 618, 790, SplitContainer01.SplitterDistance, ImageFactory.ScaleValue(404))
 
     If Not _flagThree Then
-      _counter18 = ImageFactory.ScaleValue(605)
-      ' Both start at the same limit. _counter17 then tracks the user's position.
-      _counter17 = _counter18
-      MainSplitter.SplitterDistance = _counter18
+      _defaultSplitterDistance = ImageFactory.ScaleValue(605)
+      ' Both start at the same limit. _savedSplitterDistance then tracks the user's position.
+      _savedSplitterDistance = _defaultSplitterDistance
+      MainSplitter.SplitterDistance = _defaultSplitterDistance
       SideSplitter.SplitterDistance = ImageFactory.ScaleValue(117)
       MainSplitter.IsSplitterFixed = False
       SideSplitter.IsSplitterFixed = True
@@ -131,7 +131,7 @@ Partial Public NotInheritable Class ProbPlotFrm
   End Sub
 
   Private Sub OnResizeLayout(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Resize
-    ChartHelpers.SetSplitPanelCollapse(_counter17, MainSplitter)
+    ChartHelpers.SetSplitPanelCollapse(_savedSplitterDistance, MainSplitter)
     ChartHelpers.UpdateSplitFixedPanel(SplitContainer01)
   End Sub
 
@@ -159,11 +159,11 @@ Partial Public NotInheritable Class ProbPlotFrm
 
   Private Sub OnSplitterMoved(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.SplitterEventArgs) Handles MainSplitter.SplitterMoved
     If _flagThree Then
-      ' MainSplitter may not go past _counter18 (the scaled 605 set on first load). The clamped
-      ' value is kept in _counter17 so OnResizeLayout can reapply it.
-      If MainSplitter.SplitterDistance > _counter18 Then MainSplitter.SplitterDistance = _counter18
-      _counter17 = MainSplitter.SplitterDistance
-      ChartHelpers.SetSplitPanelCollapse(_counter17, MainSplitter)
+      ' MainSplitter may not go past _defaultSplitterDistance (the scaled 605 set on first load). The clamped
+      ' value is kept in _savedSplitterDistance so OnResizeLayout can reapply it.
+      If MainSplitter.SplitterDistance > _defaultSplitterDistance Then MainSplitter.SplitterDistance = _defaultSplitterDistance
+      _savedSplitterDistance = MainSplitter.SplitterDistance
+      ChartHelpers.SetSplitPanelCollapse(_savedSplitterDistance, MainSplitter)
     End If
   End Sub
 End Class

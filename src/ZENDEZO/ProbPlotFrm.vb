@@ -820,8 +820,8 @@ Partial Public NotInheritable Class ProbPlotFrm
     Private _counter16 As Integer
     Private _sLabIndexes() As Integer
     Private _vLabIndexes() As Integer
-    Private _counter17 As Integer
-    Private _counter18 As Integer
+    Private _savedSplitterDistance As Integer
+    Private _defaultSplitterDistance As Integer
     Private _captionText As String
 
 End Class

@@ -57,11 +57,11 @@ Partial Public NotInheritable Class RosePlotFrm
 			Exit Sub
 		End If
 
-		' Clamp first so _counterO is the upper limit and _counterN never stores a distance above
+		' Clamp first so _defaultSplitterDistance is the upper limit and _savedSplitterDistance never stores a distance above
 		' it.
-		If MainSplitContainer.SplitterDistance > _counterO Then MainSplitContainer.SplitterDistance = _counterO
-		_counterN = MainSplitContainer.SplitterDistance
-    ChartHelpers.SetSplitPanelCollapse(_counterN, MainSplitContainer)
+		If MainSplitContainer.SplitterDistance > _defaultSplitterDistance Then MainSplitContainer.SplitterDistance = _defaultSplitterDistance
+		_savedSplitterDistance = MainSplitContainer.SplitterDistance
+    ChartHelpers.SetSplitPanelCollapse(_savedSplitterDistance, MainSplitContainer)
 
 	End Sub
 

@@ -177,7 +177,7 @@ Partial Public NotInheritable Class RosePlotFrm
     Private Sub HandleSplitterResize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
         Dim SD1 As Integer
         Dim SC As System.Windows.Forms.SplitContainer
-        SD1 = _counterN
+        SD1 = _savedSplitterDistance
         ' Each container is read, adjusted and stored back through its setter.
         SC = MainSplitContainer
         ChartHelpers.SetSplitPanelCollapse(SD1, SC)

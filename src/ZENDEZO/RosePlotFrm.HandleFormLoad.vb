@@ -143,9 +143,9 @@ Partial Public NotInheritable Class RosePlotFrm
         If Not _handlersActive Then
             ' The splitter and outline sizing only runs while _handlersActive is False. It is set
             ' True below, so a later load of the same instance skips it.
-            _counterO = ImageFactory.IR(605)
-            _counterN = _counterO
-            MainSplitContainer.SplitterDistance = _counterO
+            _defaultSplitterDistance = ImageFactory.IR(605)
+            _savedSplitterDistance = _defaultSplitterDistance
+            MainSplitContainer.SplitterDistance = _defaultSplitterDistance
             SecondarySplitContainer.SplitterDistance = ImageFactory.IR(117)
             MainSplitContainer.IsSplitterFixed = False
             ' Only the secondary splitter is fixed. The two main splitters stay movable.

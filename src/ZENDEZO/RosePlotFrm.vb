@@ -765,8 +765,8 @@ Partial Public NotInheritable Class RosePlotFrm
     Private _counterM As Integer
     Private _indexesB As Integer()
     Private _indexesC As Integer()
-    Private _counterN As Integer
-    Private _counterO As Integer
+    Private _savedSplitterDistance As Integer
+    Private _defaultSplitterDistance As Integer
     ''' <summary>
     ''' This text starts as Nothing until assigned, so the same String member rule as for
     ''' _textSource applies.

@@ -96,11 +96,11 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
         ' Splitter distances and minimum sizes are set on the first Load only. Later loads keep
         ' the layout the user left, because _isInitialized stays True.
         If Not _isInitialized Then
-            _intValue22 = ImageFactory.ScaleValue(605)
-            ' Both start at the scaled value of 605. _intValue22 is the upper limit for the main
-            ' splitter, and _intValue21 follows its current distance.
-            _intValue21 = _intValue22
-            GetMainSplitter().SplitterDistance = _intValue22
+            _defaultSplitterDistance = ImageFactory.ScaleValue(605)
+            ' Both start at the scaled value of 605. _defaultSplitterDistance is the upper limit for the main
+            ' splitter, and _savedSplitterDistance follows its current distance.
+            _savedSplitterDistance = _defaultSplitterDistance
+            GetMainSplitter().SplitterDistance = _defaultSplitterDistance
             InnerSplitter.SplitterDistance = ImageFactory.ScaleValue(117)
 
             GetMainSplitter().IsSplitterFixed = False
@@ -203,7 +203,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
         ' panel is still updated on every resize.
         If Not _flag6 Then
             g = GetMainSplitter()
-            ChartHelpers.SetSplitPanelCollapse(_intValue21, g)
+            ChartHelpers.SetSplitPanelCollapse(_savedSplitterDistance, g)
             MainSplitter = g
         End If
         g = GetMainSplitContainer()
@@ -215,12 +215,12 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
         ' Splitter moves are ignored until the first Load has finished, because _isInitialized is
         ' set only at its end.
         If _isInitialized And (Not _flag6) Then
-            ' Keeps the main splitter from moving past _intValue22, the distance set on first
+            ' Keeps the main splitter from moving past _defaultSplitterDistance, the distance set on first
             ' load.
-            If GetMainSplitter().SplitterDistance > _intValue22 Then GetMainSplitter().SplitterDistance = _intValue22
-            _intValue21 = GetMainSplitter().SplitterDistance
+            If GetMainSplitter().SplitterDistance > _defaultSplitterDistance Then GetMainSplitter().SplitterDistance = _defaultSplitterDistance
+            _savedSplitterDistance = GetMainSplitter().SplitterDistance
             Dim g As SplitContainer = GetMainSplitter()
-            ChartHelpers.SetSplitPanelCollapse(_intValue21, g)
+            ChartHelpers.SetSplitPanelCollapse(_savedSplitterDistance, g)
             MainSplitter = g
         End If
     End Sub

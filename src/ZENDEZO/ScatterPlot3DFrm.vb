@@ -1137,8 +1137,8 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
     Dim _labelArray1() As RenlevoControls.LabelNC
     Dim _buttonArray1() As System.Windows.Forms.Button
     Dim _intValue20 As Integer
-    Dim _intValue21 As Integer
-    Dim _intValue22 As Integer
+    Dim _savedSplitterDistance As Integer
+    Dim _defaultSplitterDistance As Integer
     ''' <summary>
     ''' These String fields start as Nothing. Calling an instance member such as Length or Trim on
     ''' one of them throws NullReferenceException until it is assigned.

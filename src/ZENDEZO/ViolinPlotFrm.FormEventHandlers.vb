@@ -98,11 +98,11 @@ Partial Public NotInheritable Class ViolinPlotFrm
         ' ignore events until _isReady is True, so setting distances here does not trigger a clamp
         ' or a redraw.
         If Not _isReady Then
-            ' _lastIndex is the largest MainSplitter distance allowed; HandleSplitterMoved clamps
+            ' _defaultSplitterDistance is the largest MainSplitter distance allowed; HandleSplitterMoved clamps
             ' to it.
-            _lastIndex = ImageFactory.ScaleX(650)
-            _savedSplitterDistance = _lastIndex
-            MainSplitter.SplitterDistance = _lastIndex
+            _defaultSplitterDistance = ImageFactory.ScaleX(650)
+            _savedSplitterDistance = _defaultSplitterDistance
+            MainSplitter.SplitterDistance = _defaultSplitterDistance
             SideSplitter.SplitterDistance = ImageFactory.ScaleX(127)
             MainSplitter.IsSplitterFixed = False
             SideSplitter.IsSplitterFixed = True
@@ -167,8 +167,8 @@ Partial Public NotInheritable Class ViolinPlotFrm
     Private Sub HandleSplitterMoved(ByVal sender As Object, ByVal e As SplitterEventArgs) Handles MainSplitter.SplitterMoved
         If _isReady Then
             ' Stops the user from dragging the splitter past the limit set on first load.
-            If MainSplitter.SplitterDistance > _lastIndex Then
-                MainSplitter.SplitterDistance = _lastIndex
+            If MainSplitter.SplitterDistance > _defaultSplitterDistance Then
+                MainSplitter.SplitterDistance = _defaultSplitterDistance
             End If
             _savedSplitterDistance = MainSplitter.SplitterDistance
             ChartHelpers.SetSplitPanelCollapse(_savedSplitterDistance, MainSplitter)

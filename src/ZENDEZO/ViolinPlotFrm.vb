@@ -1292,7 +1292,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
 
     Private _savedSplitterDistance As Integer
 
-    Private _lastIndex As Integer
+    Private _defaultSplitterDistance As Integer
     Private _activeTabPage As TabPage
     Private _captionOne As String
     Private _captionTwo As String
