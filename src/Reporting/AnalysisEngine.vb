@@ -189,10 +189,6 @@ Partial Friend NotInheritable Class AnalysisEngine
 	Private ErrorTerm As Integer 'Index of the error row, one past the last term.
 	Private ExtraFactor As Integer 'Number of the extra fixed factor, one past the last factor.
     Private TermListOnly As Integer 'Panel object 133: 1 lists the terms instead of running.
-	''' <summary>
-	''' The brackets are needed because Option is a Visual Basic keyword; uses of the field must
-	''' keep them.
-	''' </summary>
 	Private ModelString As String 'The model's term list.
 	Private ResponseIndex As Integer 'Y Increment for the Laak Matrix Row
 	Private TitlesWritten As Integer '1 once SetTitles has set the report titles.

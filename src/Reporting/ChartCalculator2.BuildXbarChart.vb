@@ -489,7 +489,7 @@ Namespace Reporting
             _chartParams.RowStop = _chartParams.NumRows
 
             ValuePrecision = _panelObjects(45).V(0)
-            ' A panel value of 1 gives 0 decimals. Any other value gives 2.
+            ' A panel value of 1 gives precision 0. Any other value gives 2.
             If ValuePrecision = 1 Then
                 ValuePrecision = 0
             Else

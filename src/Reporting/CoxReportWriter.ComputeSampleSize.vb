@@ -142,7 +142,7 @@ Partial Friend NotInheritable Class CoxReportWriter
 
         ValuePrecision = _panelObjects(15).V(0)
 
-        ' A panel value of 1 gives padding 0. Every other value gives 2, and padding 2 also
+        ' A panel value of 1 gives precision 0. Every other value gives 2, and precision 2 also
         ' selects the zero-setting format in the loop below.
         If ValuePrecision = 1 Then
             ValuePrecision = 0
