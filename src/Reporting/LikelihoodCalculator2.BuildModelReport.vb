@@ -29,7 +29,7 @@ Namespace Reporting
             On Error GoTo ErrHandler
             StringTables2.LoadStringTable(ISt, _footnotes)
 
-            SpecialFunctions.ParseNumber(_panelObjects(13).V(0), _context.Drift, _pageIndex)
+            SpecialFunctions.ParseNumber(_panelObjects(13).V(0), _context.Drift, _parseStatus)
 
             ' A panel value of 0 gives Intercept 1 and a value of 1 gives Intercept 0. NoInt is
             ' always the complement of Intercept.
@@ -90,13 +90,13 @@ Namespace Reporting
                 _context.Means(CurrentVar) = Int(_context.Means(CurrentVar))
             Next
 
-            SpecialFunctions.ParseNumber(_panelObjects(17).V(0), _context.Offset, _pageIndex)
+            SpecialFunctions.ParseNumber(_panelObjects(17).V(0), _context.Offset, _parseStatus)
             _context.Offset = Abs(_context.Offset)
 
-            SpecialFunctions.ParseNumber(_panelObjects(9).V(0), _context.Shift, _pageIndex)
+            SpecialFunctions.ParseNumber(_panelObjects(9).V(0), _context.Shift, _parseStatus)
             _context.Width = CInt(_panelObjects(7).V(0))
 
-            SpecialFunctions.ParseNumber(_panelObjects(5).V(0), Level, _pageIndex)
+            SpecialFunctions.ParseNumber(_panelObjects(5).V(0), Level, _parseStatus)
 
             ' A value strictly between 0 and 1 is read as a significance level and turned into a
             ' confidence percent, so 0.05 becomes 95. A value from 1 up to 100 is taken as a

@@ -104,13 +104,13 @@ Namespace Reporting
 
                             'this section fills in the categorical values
                             If _context.TotCatCol > 0 Then
-                                For _labelWidth = 1 To _context.TotCatCol
-                                    _gridColumns = _labelWidth + _context.NumQuantVars
+                                For _catColumn = 1 To _context.TotCatCol
+                                    _catVarIndex = _catColumn + _context.NumQuantVars
                                     ' SampleSizes holds, for each categorical column, this row's
                                     ' level index into Cat().C. That index is only the order of
                                     ' first appearance until it is remapped after the loop.
-                                    Call ModelFitting.AddUniqueObject(_extraValues(_context.Model.Vars(_gridColumns).Var.VarNo), _context.Model.Vars(_gridColumns).Var.DataType, _context.Model.Cat(_labelWidth).NumC, _context.Model.Cat(_labelWidth).C, Entries(_context.CountKind.Total).SampleSizes(_labelWidth))
-                                Next _labelWidth
+                                    Call ModelFitting.AddUniqueObject(_extraValues(_context.Model.Vars(_catVarIndex).Var.VarNo), _context.Model.Vars(_catVarIndex).Var.DataType, _context.Model.Cat(_catColumn).NumC, _context.Model.Cat(_catColumn).C, Entries(_context.CountKind.Total).SampleSizes(_catColumn))
+                                Next _catColumn
                             End If
 
                             'this section fills in the frequency value
@@ -242,13 +242,13 @@ Namespace Reporting
                 Next CurrentVar
 
                 'replace the category indices of each row by their sorted positions
-                For _lineWidth = 1 To _context.CountKind.Total
-                    With Entries(_lineWidth)
+                For _entryIndex = 1 To _context.CountKind.Total
+                    With Entries(_entryIndex)
                         For CurrentVar = 1 To _context.TotCatCol
                             .SampleSizes(CurrentVar) = _context.Model.Cat(CurrentVar).CIS(.SampleSizes(CurrentVar))
                         Next CurrentVar
                     End With
-                Next _lineWidth
+                Next _entryIndex
 
                 Call ModelBuilder2.LoadCategories(1, _context.NumQuantVars, _context.TotCatCol, _context.TotQuantInts, _categoryType, _context.Model)
             End If

@@ -76,7 +76,7 @@ Namespace Reporting
         Private Sub WriteLikelihoodTable()
             Batch = 0
             ' There is one row per model term plus one final row for the whole model.
-            For _historyIndex = 1 To _context.Model.NumTerms + 1
+            For _termIndex = 1 To _context.Model.NumTerms + 1
                 If Batch = 0 Then
                     Call WriteReportHeader()
                 End If
@@ -86,26 +86,26 @@ Namespace Reporting
                 _rowValues2 = New Object(6) {}
                 ' When Intercept is not 1, term 1 falls through to the general branch like any
                 ' other term.
-                If _historyIndex = 1 And _context.Model.Intercept = 1 Then
-                    _standardDeviation = _context.Model.Terms(_historyIndex).NumDF
+                If _termIndex = 1 And _context.Model.Intercept = 1 Then
+                    _standardDeviation = _context.Model.Terms(_termIndex).NumDF
                     _rowValues2(1) = StringTable.ReadString(306738)
                     _rowValues2(2) = _standardDeviation
                     _rowValues2(3) = ListSamples.FormatNumberValue(-2 * _context.Sd, _formatCodes(6))
-                ElseIf _historyIndex = _context.Model.NumTerms + 1 Then
+                ElseIf _termIndex = _context.Model.NumTerms + 1 Then
                     _rowValues2(1) = StringTable.ReadString(1198295)
                     ' The whole-model row reports NumActiveXs as its degrees of freedom.
                     _standardDeviation = _subModel.NumActiveXs
                     _rowValues2(2) = _standardDeviation
                     _rowValues2(3) = ListSamples.FormatNumberValue(-2 * _context.Power, _formatCodes(6))
                 Else
-                    _standardDeviation = _context.Model.Terms(_historyIndex).NumDF
-                    _rowValues2(1) = _context.Model.Terms(_historyIndex).NameCase
+                    _standardDeviation = _context.Model.Terms(_termIndex).NumDF
+                    _rowValues2(1) = _context.Model.Terms(_termIndex).NameCase
                     _rowValues2(2) = _standardDeviation
-                    _rowValues2(3) = ListSamples.FormatNumberValue(-2 * _context.Model.Terms(_historyIndex).LogLike, _formatCodes(6))
+                    _rowValues2(3) = ListSamples.FormatNumberValue(-2 * _context.Model.Terms(_termIndex).LogLike, _formatCodes(6))
                     ' The likelihood-ratio chi-square is 2 * |LogLike - Power|. For example,
                     ' LogLike -120 and Power -115 give 10, and with 2 df the probability is 1 -
                     ' CDF ≈ 0.0067.
-                    _minValue = 2 * Abs(_context.Model.Terms(_historyIndex).LogLike - _context.Power)
+                    _minValue = 2 * Abs(_context.Model.Terms(_termIndex).LogLike - _context.Power)
                     _chiSquare = 1 - DistributionFunctions.ChiSquareCdf(_minValue, _standardDeviation)
                     _rowValues2(4) = ListSamples.FormatNumberValue(_minValue, _formatCodes(3))
                     _rowValues2(5) = ListSamples.FormatNumberValue(_chiSquare, _formatCodes(5))

@@ -21,7 +21,7 @@ Namespace Reporting
             ' There are NumTerms + 2 rows. The last two are the model total (NumTerms + 1) and the
             ' Cv row (NumTerms + 2), so the NumTerms + 2 test must come before the NumTerms + 1
             ' test.
-            For _historyIndex = 1 To _context.Model.NumTerms + 2
+            For _termIndex = 1 To _context.Model.NumTerms + 2
                 If Batch = 0 Then
                     AutoReportModule.SetReportTitleOnly(StringTable.ReadString(659456), 0, Report)
                     AutoReportModule.Invoke("", 0, "", 0, "", 0, StringTable.ReadString(1291465), 0, "", 0, "", 0, Report)
@@ -37,9 +37,9 @@ Namespace Reporting
 
                 ' Without an intercept, row 1 goes to the Else branch and is read as an ordinary
                 ' term from Terms(1).
-                If _historyIndex = 1 And _context.Model.Intercept = 1 Then
+                If _termIndex = 1 And _context.Model.Intercept = 1 Then
                     _standardDeviation =
-                        _context.Model.Terms(_historyIndex).NumDF
+                        _context.Model.Terms(_termIndex).NumDF
 
                     _rowValues2(1) = StringTable.ReadString(306738)
                     _rowValues2(2) = _standardDeviation
@@ -48,7 +48,7 @@ Namespace Reporting
                     _rowValues2(4) =
                         ListSamples.FormatNumberValue(0.0, _formatCodes(13))
 
-                ElseIf _historyIndex = _context.Model.NumTerms + 2 Then
+                ElseIf _termIndex = _context.Model.NumTerms + 2 Then
                     _rowValues2(1) = StringTable.ReadString(1198574)
                     _rowValues2(2) = _context.Skew
                     _rowValues2(3) =
@@ -58,7 +58,7 @@ Namespace Reporting
                     _rowValues2(6) =
                         ListSamples.FormatNumberValue(0.0, _formatCodes(13))
 
-                ElseIf _historyIndex = _context.Model.NumTerms + 1 Then
+                ElseIf _termIndex = _context.Model.NumTerms + 1 Then
                     _rowValues2(1) = StringTable.ReadString(1198295)
                     _standardDeviation = _subModel.NumActiveXs
                     _rowValues2(2) = _standardDeviation
@@ -73,16 +73,16 @@ Namespace Reporting
 
                 Else
                     _standardDeviation =
-                        _context.Model.Terms(_historyIndex).NumDF
+                        _context.Model.Terms(_termIndex).NumDF
 
-                    _rowValues2(1) = _context.Model.Terms(_historyIndex).NameCase
+                    _rowValues2(1) = _context.Model.Terms(_termIndex).NameCase
                     _rowValues2(2) = _standardDeviation
                     _rowValues2(3) =
-                        ListSamples.FormatNumberValue(_context.Model.Terms(_historyIndex).LogLike, _formatCodes(6))
+                        ListSamples.FormatNumberValue(_context.Model.Terms(_termIndex).LogLike, _formatCodes(6))
 
-                    If _context.Sd < _context.Model.Terms(_historyIndex).LogLike Then
+                    If _context.Sd < _context.Model.Terms(_termIndex).LogLike Then
                         _aicValue =
-                            Math.Abs(_context.Sd - _context.Model.Terms(_historyIndex).LogLike) /
+                            Math.Abs(_context.Sd - _context.Model.Terms(_termIndex).LogLike) /
                             Math.Abs(_context.Cv - _context.Sd)
                     Else
                         _aicValue = -1.7E+308
@@ -121,9 +121,9 @@ Namespace Reporting
 
             Batch = 0
 
-            For CurrentVar = 1 To _gridRows
+            For CurrentVar = 1 To _stepLogCount
                 ' Batch only grows, so the headings and the cancel poll run only before the first
-                ' row. When _gridRows is 0, nothing is written before the layout call.
+                ' row. When _stepLogCount is 0, nothing is written before the layout call.
                 If Batch = 0 Then
                     ChartHelpers.PollForCancel()
                     AutoReportModule.SetReportTitleOnly(StringTable.ReadString(659279), 0, Report)
@@ -146,8 +146,8 @@ Namespace Reporting
                         _rowValues2(2) = StringTable.ReadString(980071)
                     End If
 
-                    ' _poisDetResults is read from index 1 to _gridRows, so it needs at least
-                    ' _gridRows + 1 elements.
+                    ' _poisDetResults is read from index 1 to _stepLogCount, so it needs at least
+                    ' _stepLogCount + 1 elements.
                     _rowValues2(3) = _poisDetResults(CurrentVar).NumTerms
                     _rowValues2(4) = _poisDetResults(CurrentVar).MX
                     _rowValues2(5) =

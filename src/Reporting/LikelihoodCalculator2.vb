@@ -5,7 +5,7 @@ Namespace Reporting
         ''' Integer and Double, and Nothing for String, arrays and object references.
         ''' </summary>
         Private _rowCount As Integer
-        Private _columnCount As Integer
+        Private _bestTerm As Integer
         Private _minValue As Double
         Private _complement As Double
         ''' <summary>
@@ -28,7 +28,7 @@ Namespace Reporting
         Private _powerTarget As Double
         Private _effectSize As Double
         Private _standardDeviation As Double
-        Private _seedValue As Integer
+        Private _dfIndex As Integer
         Private Denominator As Double
         Private _owningPanel As ZENDEZO.PanelFrm
         Private SecondaryFactors() As Factors.FactorType
@@ -38,29 +38,29 @@ Namespace Reporting
         Private Report As Reporting2.HeType
         Private CurrentVar As Integer
         Private SelectedVar As Integer
-        Private _pageIndex As Integer
+        Private _parseStatus As Integer
         Private _inputPlotType As Reporting2.ScatPlotInType
         Private _outputPlotType As Reporting2.ScatPlotInType
         Private _xAxisIndex As Integer
-        Private _yAxisIndex As Integer
-        Private _gridRows As Integer
-        Private _gridColumns As Integer
+        Private _droppedTerm As Integer
+        Private _stepLogCount As Integer
+        Private _catVarIndex As Integer
         Private _tickCount As Integer
-        Private _labelWidth As Integer
-        Private _labelHeight As Integer
-        Private _marginLeft As Integer
+        Private _catColumn As Integer
+        Private _activeColumnCount As Integer
+        Private _termDfCount As Integer
         Private _rowIndex As Integer
         Private _fontSize As Integer
-        Private _lineWidth As Integer
+        Private _entryIndex As Integer
         Private _xValues() As Double
         Private Batch As Integer
-        Private _meanValue As Double
+        Private _bestLogLike As Double
         Private LogValue As Double
         Private Accumulator() As Double
         Private _dfNumerator As Integer
         Private EulerE As Double
         Private MinValues() As Double
-        Private _minIndex As Integer
+        Private _stepLogCapacity As Integer
         Private StartCount As Integer
         ''' <summary>
         ''' A String field starts as Nothing, not as an empty string, so text built from it without
@@ -74,7 +74,7 @@ Namespace Reporting
         Private _tertiarySubModel As ZENDEZO.PRSubModelType
         Private _matrixPrintType As MatrixPrintHelpers.MatPrintType
         Private Amount As Double
-        Private _sampleIndex As Integer
+        Private _searchStep As Integer
         Private _classCount As Integer
         Private _testCount As Integer
         Private _groupCount As Integer
@@ -83,7 +83,7 @@ Namespace Reporting
         Private _panelObjects() As Reporting2.PanelObjType
         Private Entries() As ReducedParams
         Private _detailItems() As ReducedParams
-        Private _columnIndex As Integer
+        Private _swapTerm As Integer
         Private _context As AnalysisInput
         Private _poisDetResults() As AnalysisModels.PoisSSDetType
         Private _binCount As Integer
@@ -119,10 +119,10 @@ Namespace Reporting
         Private _pointCount As Integer
         Private _pointsX() As Double
         Private _pointIndices() As Integer
-        Private _legendRows As Integer
-        Private _legendColumns As Integer
+        Private _swapMade As Integer
+        Private _swappedInTerm As Integer
         Private _plotRange As Reporting2.AxisInfo
-        Private _historyIndex As Integer
+        Private _termIndex As Integer
         Private _formulaText As String
         ''' <summary>
         ''' This array is separate from SecondaryFactors, _interactionFactors and _blockFactors even
