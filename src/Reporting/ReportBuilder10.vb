@@ -5,28 +5,28 @@ Partial Friend NotInheritable Class ReportBuilder10
 	Private _titleText As String
 	Private _subtitleText As String
 	Private _footerText As String
-	Private _headerText As String
-	Private _captionText As String
-	Private _noteText As String
-	Private _pageNumber As Integer
-	Private _rowCount As Integer
-	Private _columnCount As Integer
+	Private _labelBoth As String
+	Private _labelLower As String
+	Private _labelUpper As String
+	Private _decisionUpper As Integer
+	Private _decisionLower As Integer
+	Private _decisionBoth As Integer
 	''' <summary>
 	''' With Option Strict Off, members used on these Object fields bind late, so a misnamed member
 	''' fails only at run time.
 	''' </summary>
-	Private _sourceData As Object
-	Private _dataTable As Object
-	Private _resultCache As Object
-	Private _selectionState As Object
-	Private _modelState As Object
-	Private _tagValue As Object
+	Private _statTextBoth As Object
+	Private _statTextLower As Object
+	Private _statTextUpper As Object
+	Private _probTextBoth As Object
+	Private _probTextLower As Object
+	Private _probTextUpper As Object
 	Private _sectionIndex As Integer
-	Private _lineIndex As Integer
-	Private _itemIndex As Integer
-	Private _fileName As String
-	Private _scaleFactor As Double
-	Private _fontSize As Integer
+	Private _seEntered As Integer
+	Private _sdEntered As Integer
+	Private _confidencePercent As String
+	Private _hypoDiff As Double
+	Private _decimals As Integer
 	Private _currentDocument As Reporting2.HeType
 	''' <summary>
 	''' VB gives the upper bound, not the length, so this holds three hypotheses, indices 0 through
@@ -49,37 +49,37 @@ Partial Friend NotInheritable Class ReportBuilder10
 	Private _tTestPrimary As GroupSequentialModule.Ttest2TwoMeansType
 	Private _tTestSecondary As GroupSequentialModule.Ttest2TwoMeansType
 	Private _tTestTertiary As GroupSequentialModule.Ttest2TwoMeansType
-	Private _xAxisLabel As String
-	Private _yAxisLabel As String
-	Private _legendText As String
-	Private _commentText As String
-	Private _leftMargin As Double
-	Private _rightMargin As Double
-	Private _topMargin As Double
-	Private _bottomMargin As Double
-	Private _lineWidth As Double
-	Private _lineSpacing As Double
-	Private _offsetX As Double
-	Private _offsetY As Double
-	Private _minValue As Double
+	Private _probFormat As String
+	Private _meanFormat As String
+	Private _statFormat As String
+	Private _sdFormat As String
+	Private _upperLimitQuantile As Double
+	Private _upperSdLimit As Double
+	Private _testLevel As Double
+	Private _alpha As Double
+	Private _lowerSdLimit As Double
+	Private _lowerLimitQuantile As Double
+	Private _sdRatio As Double
+	Private _sdOne As Double
+	Private _sdTwo As Double
 	Private _maxValue As Double
-	Private _stepSize As Double
+	Private _combinedProb As Double
 
-	Private _rowHeight As Integer
-	Private _columnWidth As Integer
-	Private _startRow As Integer
-	Private _endRow As Integer
-	Private _startColumn As Integer
-	Private _endColumn As Integer
-	Private _fontWeight As Integer
-	Private _alignment As Integer
-	Private _sortOrder As Integer
-	Private _decimalPlaces As Integer
-	Private _precision As Integer
-	Private _tickCount As Integer
-	Private _colorIndex As Integer
-	Private _ratio As Double
-	Private _baselineValue As Double
+	Private _showSummaryReport As Integer
+	Private _showTTestReport As Integer
+	Private _intervalType As Integer
+	Private _showSdLimitsReport As Integer
+	Private _showSdRatioReport As Integer
+	Private _tailSelection As Integer
+	Private _showEqualVarTestReport As Integer
+	Private _showEqualVarPowerReport As Integer
+	Private _showUnequalVarTestReport As Integer
+	Private _showUnequalVarPowerReport As Integer
+	Private _showZTestReport As Integer
+	Private _showBoundsReport As Integer
+	Private _showFTestReport As Integer
+	Private _lowerBound As Double
+	Private _upperBound As Double
 	Private _panelObjects() As Reporting2.PanelObjType
 	Private _panelForm As ZENDEZO.PanelFrm
 End Class
