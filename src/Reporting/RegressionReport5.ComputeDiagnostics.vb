@@ -14,8 +14,8 @@ Partial Friend NotInheritable Class RegressionReport5
 		_model.P = _model.NAX + 1 - _model.Mdl.NoInt
 		_model.NP = _model.N - _model.P
 		_model.NP1 = _model.N - _model.P - 1
-		_ratio = 0 'SAVE SUM OF RESIDUALS SQUARED
-		_opacity = 0 'SAVE SUM OF SQUARED SUCCESSIVE RESIDUAL DIFFERENCES
+		_sumSquaredResiduals = 0 'SAVE SUM OF RESIDUALS SQUARED
+		_sumSquaredDiffs = 0 'SAVE SUM OF SQUARED SUCCESSIVE RESIDUAL DIFFERENCES
 		If _model.N > 0 Then
 			' Example: P=4, N=100 gives leverage cutoffs 0.08 and 0.12 and a DFFITS cutoff of 0.4.
 			_leverageCutoff2 = 2 * _model.P / _model.N
@@ -73,13 +73,13 @@ Partial Friend NotInheritable Class RegressionReport5
 		_model.AAPErrorN = 0 'count number of % errors
 
 		For _columnIndex = 1 To _model.Nobs
-			_printCopies = _model.ArrayData.RowUsed(_columnIndex)
+			_rowNumber = _model.ArrayData.RowUsed(_columnIndex)
 
-			RegressionCalculations.ComputeObservationStats(_printCopies, _currentObservation, _model)
+			RegressionCalculations.ComputeObservationStats(_rowNumber, _currentObservation, _model)
 
 			If _columnIndex Mod 200 = 0 Then
 				ChartHelpers.PollForCancel()
-				StyleMapper.AppendLine(_panel.RichTextBox_Notes, StringTable.ReadString(570508) & CStr(Abs(_printCopies)))
+				StyleMapper.AppendLine(_panel.RichTextBox_Notes, StringTable.ReadString(570508) & CStr(Abs(_rowNumber)))
 			End If
 
 			'COMPUTE DW (DURBIN WATSON) AND SERIAL CORRELATION RESIDUALS INFO
@@ -137,8 +137,8 @@ Partial Friend NotInheritable Class RegressionReport5
 					_lastResidual = _currentObservation.Curve.PressResidual
 					_model.PressAbs = _model.PressAbs + Abs(_currentObservation.Curve.PressResidual) 'SUM OF ABSOLUTE PRESS RESIDUALS
 					_model.Press = _model.Press + _currentObservation.Curve.PressResidual ^ 2 'SUM OF SQUARED PRESS RESIDUALS
-					_ratio = _ratio + _currentObservation.Curve.Residual ^ 2
-					If _previousResidual <> -1.7E+308 Then _opacity = _opacity + (_currentObservation.Curve.Residual - _previousResidual) ^ 2
+					_sumSquaredResiduals = _sumSquaredResiduals + _currentObservation.Curve.Residual ^ 2
+					If _previousResidual <> -1.7E+308 Then _sumSquaredDiffs = _sumSquaredDiffs + (_currentObservation.Curve.Residual - _previousResidual) ^ 2
 					_previousResidual = _currentObservation.Curve.Residual
 				End If
 
@@ -164,16 +164,16 @@ Partial Friend NotInheritable Class RegressionReport5
 						Select Case RowIndex
 							Case Is = 1
 								'ACTUAL 
-								ProcDataHelpers.StoreDouble(_currentObservation.Curve.ActualValue, _printCopies, RowIndex, 0)
+								ProcDataHelpers.StoreDouble(_currentObservation.Curve.ActualValue, _rowNumber, RowIndex, 0)
 							Case Is = 2
 								'RESIDUAL 
-								ProcDataHelpers.StoreDouble(_currentObservation.Curve.Residual, _printCopies, RowIndex, 0)
+								ProcDataHelpers.StoreDouble(_currentObservation.Curve.Residual, _rowNumber, RowIndex, 0)
 							Case Is = 3
 								'FITLOWER 
-								ProcDataHelpers.StoreDouble(_currentObservation.Curve.RangeLimits.Lower, _printCopies, RowIndex, 0)
+								ProcDataHelpers.StoreDouble(_currentObservation.Curve.RangeLimits.Lower, _rowNumber, RowIndex, 0)
 							Case Is = 4
 								'FITUPPER 
-								ProcDataHelpers.StoreDouble(_currentObservation.Curve.RangeLimits.Upper, _printCopies, RowIndex, 0)
+								ProcDataHelpers.StoreDouble(_currentObservation.Curve.RangeLimits.Upper, _rowNumber, RowIndex, 0)
 						End Select
 					End If
 				Next
@@ -208,8 +208,8 @@ Partial Friend NotInheritable Class RegressionReport5
 			ArraySorter.SortLeadingDoubles(_model.NumNoMissResid, _model.ArrayData.Resid)
 
 			''WILK-SHAPIRO AND ANDERSON DARLING STATISTICS
-			ShapiroWilk.ShapiroWilkTest((_model.NumNoMissResid), _model.ArrayData.Resid, _model.SWilk, _model.SWilkProb, _fontSize)
-			ShapiroWilk.AndersonDarlingTest((_model.NumNoMissResid), _model.ArrayData.Resid, 2, _model.AD, _model.ADProb, _fontSize)
+			ShapiroWilk.ShapiroWilkTest((_model.NumNoMissResid), _model.ArrayData.Resid, _model.SWilk, _model.SWilkProb, _testErrorCode)
+			ShapiroWilk.AndersonDarlingTest((_model.NumNoMissResid), _model.ArrayData.Resid, 2, _model.AD, _model.ADProb, _testErrorCode)
 			ChartHelpers.PollForCancel()
 		End If
 
@@ -224,10 +224,10 @@ Partial Friend NotInheritable Class RegressionReport5
 		End If
 
 		''DURBIN WATSON STAT
-		If Abs(_ratio) > GlobalSettings.ChartScale Then
+		If Abs(_sumSquaredResiduals) > GlobalSettings.ChartScale Then
 			' Example: differences summing to 40 over squares summing to 20 give DW 2; a tiny
 			' denominator leaves the marker.
-			_model.DW.DW = _opacity / _ratio
+			_model.DW.DW = _sumSquaredDiffs / _sumSquaredResiduals
 		Else : _model.DW.DW = -1.7E+308
 		End If
 	End Sub

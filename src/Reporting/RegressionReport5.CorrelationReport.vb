@@ -164,8 +164,8 @@ Partial Friend NotInheritable Class RegressionReport5
 			End If
 
 			' Restart the sum for each coefficient.
-			_normalizedX = 0
-			For _pageIndex = 1 To RowCount
+			_decompositionTotal = 0
+			For _eigenIndex = 1 To RowCount
 				If LayoutMode = 1 Then
 					' A term is added only when this coefficient's own eigenvalue is positive.
 					' Otherwise the sum stays 0 and the whole column is written as zeros below.
@@ -174,30 +174,30 @@ Partial Friend NotInheritable Class RegressionReport5
 						' the sum of that term over all j. For example, with eigenvalues 2 and 0.5
 						' and v^2 of 0.5 each, the terms are 0.25 and 1, the sum is 1.25, and the
 						' shares are 20% and 80%.
-						_normalizedX = _normalizedX + ((_model.Mat.CorrEvC(_cutoffIndex, _pageIndex) ^ 2) / _model.Mat.CorrEv(_pageIndex))
+						_decompositionTotal = _decompositionTotal + ((_model.Mat.CorrEvC(_cutoffIndex, _eigenIndex) ^ 2) / _model.Mat.CorrEv(_eigenIndex))
 					End If
 				Else
 					If _model.Mat.CrossProductEigenvalues(_cutoffIndex) > 0 Then
-						_normalizedX = _normalizedX + ((_model.Mat.CrossProductEigenvectors(_cutoffIndex, _pageIndex) ^ 2) / _model.Mat.CrossProductEigenvalues(_pageIndex))
+						_decompositionTotal = _decompositionTotal + ((_model.Mat.CrossProductEigenvectors(_cutoffIndex, _eigenIndex) ^ 2) / _model.Mat.CrossProductEigenvalues(_eigenIndex))
 					End If
 				End If
-			Next _pageIndex
-			For _pageIndex = 1 To RowCount
-				If _normalizedX > 0 Then
+			Next _eigenIndex
+			For _eigenIndex = 1 To RowCount
+				If _decompositionTotal > 0 Then
 					If LayoutMode = 1 Then
 						' Cells for eigenvalues of 0 or less keep the zero left by ReDim.
-						If _model.Mat.CorrEv(_pageIndex) > 0 Then
-							ResultMatrix(_pageIndex, _cutoffIndex + Table.FixedColumn) = (_model.Mat.CorrEvC(_cutoffIndex, _pageIndex) ^ 2) / _model.Mat.CorrEv(_pageIndex) / _normalizedX * 100
+						If _model.Mat.CorrEv(_eigenIndex) > 0 Then
+							ResultMatrix(_eigenIndex, _cutoffIndex + Table.FixedColumn) = (_model.Mat.CorrEvC(_cutoffIndex, _eigenIndex) ^ 2) / _model.Mat.CorrEv(_eigenIndex) / _decompositionTotal * 100
 						End If
 					Else
-						If _model.Mat.CrossProductEigenvalues(_pageIndex) > 0 Then
-							ResultMatrix(_pageIndex, _cutoffIndex + Table.FixedColumn) = (_model.Mat.CrossProductEigenvectors(_cutoffIndex, _pageIndex) ^ 2) / _model.Mat.CrossProductEigenvalues(_pageIndex) / _normalizedX * 100
+						If _model.Mat.CrossProductEigenvalues(_eigenIndex) > 0 Then
+							ResultMatrix(_eigenIndex, _cutoffIndex + Table.FixedColumn) = (_model.Mat.CrossProductEigenvectors(_cutoffIndex, _eigenIndex) ^ 2) / _model.Mat.CrossProductEigenvalues(_eigenIndex) / _decompositionTotal * 100
 						End If
 					End If
 				Else
-					ResultMatrix(_pageIndex, _cutoffIndex + Table.FixedColumn) = 0
+					ResultMatrix(_eigenIndex, _cutoffIndex + Table.FixedColumn) = 0
 				End If
-			Next _pageIndex
+			Next _eigenIndex
 		Next _cutoffIndex
 
 		' Make the print array

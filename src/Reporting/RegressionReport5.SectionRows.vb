@@ -75,8 +75,8 @@ Namespace Reporting
           StyleMapper.AppendLine(_panel.RichTextBox_Notes, StringTable.ReadString(1266037) & SectionMode & StringTable.ReadString(1266084) & _columnIndex & StringTable.ReadString(278327) & _model.Nobs)
         End If
 
-        _printCopies = _model.ArrayData.RowUsed(_columnIndex)
-        RegressionCalculations.ComputeObservationStats(_printCopies, _currentObservation, _model)
+        _rowNumber = _model.ArrayData.RowUsed(_columnIndex)
+        RegressionCalculations.ComputeObservationStats(_rowNumber, _currentObservation, _model)
         ' A fresh eight-slot array is made for each row. Slot 0 is never used, and slots not
         ' filled in stay Nothing.
         _rowValues = New Object(7) {}
@@ -100,7 +100,7 @@ Namespace Reporting
               HeaderCount = HeaderCount + 1
               ' Abs prints the row marker unsigned, so a negative value from RowUsed appears as
               ' its magnitude.
-              _rowValues(1) = System.Math.Abs(_printCopies)
+              _rowValues(1) = System.Math.Abs(_rowNumber)
               _rowValues(2) = ListSamples.FormatNumberValue(_currentObservation.Estimate, _model.Fmt(14))
               _rowValues(3) = ListSamples.FormatNumberValue(_currentObservation.ObservationData.StandardError, _model.Fmt(14))
               _rowValues(4) = ListSamples.FormatNumberValue(_currentObservation.ObservationData.RangeBounds.SE, _model.Fmt(11))
@@ -121,7 +121,7 @@ Namespace Reporting
                 AutoReportModule.Invoke(StringTable.ReadString(525881), 0, StringTable.ReadString(830486), 0, StringTable.ReadString(869781), 0, StringTable.ReadString(869781), 0, StringTable.ReadString(85551), 0, StringTable.ReadString(85614), 0, _reportState)
               End If
               HeaderCount = HeaderCount + 1
-              _rowValues(1) = System.Math.Abs(_printCopies)
+              _rowValues(1) = System.Math.Abs(_rowNumber)
               _rowValues(2) = ListSamples.FormatNumberValue(_currentObservation.Estimate, _model.Fmt(14))
               _rowValues(3) = ListSamples.FormatNumberValue(_currentObservation.ObservationData.StandardError, _model.Fmt(14))
               _rowValues(4) = ListSamples.FormatNumberValue(_currentObservation.ObservationData.RangeLimits.SE, _model.Fmt(11))
@@ -142,7 +142,7 @@ Namespace Reporting
                 AutoReportModule.Invoke(StringTable.ReadString(525881), 0, StringTable.ReadString(830486), 0, StringTable.ReadString(869781), 0, StringTable.ReadString(58383), 0, StringTable.ReadString(294830), 0, _reportState)
               End If
               HeaderCount = HeaderCount + 1
-              _rowValues(1) = System.Math.Abs(_printCopies)
+              _rowValues(1) = System.Math.Abs(_rowNumber)
               _rowValues(2) = ListSamples.FormatNumberValue(_currentObservation.Estimate, _model.Fmt(14))
               _rowValues(3) = ListSamples.FormatNumberValue(_currentObservation.ObservationData.StandardError, _model.Fmt(14))
               _rowValues(4) = ListSamples.FormatNumberValue(_currentObservation.ObservationData.Deviation, _model.Fmt(14))
@@ -175,7 +175,7 @@ Namespace Reporting
                 AutoReportModule.Invoke(StringTable.ReadString(525881), 0, StringTable.ReadString(58383), 0, StringTable.ReadString(651509), 0, StringTable.ReadString(888635), 0, StringTable.ReadString(648392), 0, StringTable.ReadString(648366), 0, StringTable.ReadString(648349), 0, _reportState)
               End If
               HeaderCount = HeaderCount + 1
-              _rowValues(1) = System.Math.Abs(_printCopies)
+              _rowValues(1) = System.Math.Abs(_rowNumber)
               _rowValues(2) = ListSamples.FormatNumberValue(_currentObservation.ObservationData.Residual, _model.Fmt(14))
               _rowValues(3) = ListSamples.FormatNumberValue(_currentObservation.ObservationData.StudentResidual, _model.Fmt(14))
               _rowValues(4) = ListSamples.FormatNumberValue(_currentObservation.ObservationData.Leverage, _model.Fmt(2))

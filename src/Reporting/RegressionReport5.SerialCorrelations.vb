@@ -16,12 +16,12 @@ Namespace Reporting
                 For RowIndex = 1 To 8
                     AutoReportModule.AppendValues(RowIndex, DefaultInt, ListSamples.FormatNumberValue(_model.Mat.SerialCorr(RowIndex), _model.Fmt(2)), DefaultInt, RowIndex + 8, DefaultInt, ListSamples.FormatNumberValue(_model.Mat.SerialCorr(RowIndex + 8), _model.Fmt(2)), DefaultInt, RowIndex + 16, DefaultInt, ListSamples.FormatNumberValue(_model.Mat.SerialCorr(RowIndex + 16), _model.Fmt(2)), DefaultInt, _reportState, "", 0)
                 Next
-                _defaultValue = GlobalSettings.EmptyValue
+                _correlationLimitText = GlobalSettings.EmptyValue
                 ' Two over the root of the residual count is the white-noise band; 100 residuals
                 ' give 0.2. With no residuals the value stays GlobalSettings.EmptyValue, so no
                 ' division by zero happens.
-                If (_model.NumNoMissResid > 0) Then _defaultValue = ListSamples.FormatNumberValue(2.0! / Math.Sqrt(_model.NumNoMissResid), _model.Fmt(2))
-                AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(1267601) & _defaultValue & StringTable.ReadString(201514), 0, _reportState, 0)
+                If (_model.NumNoMissResid > 0) Then _correlationLimitText = ListSamples.FormatNumberValue(2.0! / Math.Sqrt(_model.NumNoMissResid), _model.Fmt(2))
+                AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(1267601) & _correlationLimitText & StringTable.ReadString(201514), 0, _reportState, 0)
                 Dim columns(2) As Integer
                 ' Columns 1, 3 and 5 hold the lag numbers of the three pairs.
                 columns(0) = 1 : columns(1) = 3 : columns(2) = 5

@@ -8,7 +8,7 @@ Namespace Reporting
             HeaderCount = 0
             Call AutoReportModule.WriteSectionList(211, 211, SectionIndex, _sectionLists)
             ' The first row's change is measured from zero, so it equals that row's R².
-            _offsetY = 0
+            _previousR2 = 0
             For RowIndex = 1 To _model.SSMaxVars
                 ' HeaderCount is reset per section and only ever increases, so the title, header
                 ' rows and cancel check run once, before the first row.
@@ -23,12 +23,12 @@ Namespace Reporting
                 _rowValues(1) = _model.PS(RowIndex).NumTerms
                 _rowValues(2) = _model.PS(RowIndex).NumXs
                 _rowValues(3) = ListSamples.FormatNumberValue(_model.PS(RowIndex).R2, _model.Fmt(2))
-                ' The change is taken before _offsetY moves to this row's R², so each row shows
+                ' The change is taken before _previousR2 moves to this row's R², so each row shows
                 ' its gain over the previous size. For example, R² values 0.40 and 0.55 give
                 ' changes 0.40 and 0.15.
-                _chiSquare = _model.PS(RowIndex).R2 - _offsetY
-                _offsetY = _model.PS(RowIndex).R2
-                _rowValues(4) = ListSamples.FormatNumberValue(_chiSquare, _model.Fmt(2))
+                _r2Change = _model.PS(RowIndex).R2 - _previousR2
+                _previousR2 = _model.PS(RowIndex).R2
+                _rowValues(4) = ListSamples.FormatNumberValue(_r2Change, _model.Fmt(2))
                 Call AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), DefaultInt, _rowValues(4), DefaultInt, _reportState, "", 0)
             Next
             ' Layout is applied after all rows are appended, so it covers the whole table.

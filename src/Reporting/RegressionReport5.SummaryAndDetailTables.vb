@@ -26,43 +26,43 @@ Namespace Reporting
 
                 _rowValues(1) = _model.Mdl.XLab(RowIndex)
 
-                _errorDf = _loopIndex
+                _stepDf = _loopIndex
                 ' The residual df for a model holding the first _loopIndex terms. The NoInt flag
                 ' adds one df back.
                 _residualDf = _model.N + _model.Mdl.NoInt - _loopIndex - 1
                 ' These are the terms still to be added. At the last step this is 0, so the
                 ' reduced-model test keeps its sentinel.
-                _bottomMargin = _model.NAX - _loopIndex
+                _termsLeft = _model.NAX - _loopIndex
                 _totalDf = _model.DFe
                 ' Each statistic starts at this sentinel. It is kept whenever a guard below fails,
                 ' so a test that cannot be computed still fills its column.
-                _alpha = -1.7E+308
-                _beta = -1.7E+308
-                _gamma = -1.7E+308
-                _delta = -1.7E+308
+                _stepF = -1.7E+308
+                _stepFProb = -1.7E+308
+                _remainingF = -1.7E+308
+                _remainingFProb = -1.7E+308
 
-                ' The partial F uses this step's R-squared on _errorDf numerator df against the
+                ' The partial F uses this step's R-squared on _stepDf numerator df against the
                 ' residual df. For N=20, NoInt=0, step 2 and R-squared 0.5: 0.5/2 / (0.5/17) =
                 ' 8.5. A perfect fit (R-squared 1) or no residual df skips it.
-                If _errorDf > 0 AndAlso _residualDf > 0 AndAlso 1 - _model.Mat.SquaredR2(RowIndex) > 0 Then
-                    _alpha = _model.Mat.SquaredR2(RowIndex) / _errorDf / ((1 - _model.Mat.SquaredR2(RowIndex)) / _residualDf)
-                    _beta = 1 - DistributionFunctions.FDistributionCdf(_alpha, _errorDf, _residualDf)
+                If _stepDf > 0 AndAlso _residualDf > 0 AndAlso 1 - _model.Mat.SquaredR2(RowIndex) > 0 Then
+                    _stepF = _model.Mat.SquaredR2(RowIndex) / _stepDf / ((1 - _model.Mat.SquaredR2(RowIndex)) / _residualDf)
+                    _stepFProb = 1 - DistributionFunctions.FDistributionCdf(_stepF, _stepDf, _residualDf)
                 End If
                 ' The F test for the terms after this step compares the full-model R-squared with
                 ' this step's. For R-squared 0.8, this step 0.5, 2 terms left and DFe 15: 0.3/2 /
                 ' (0.2/15) = 11.25.
-                If _bottomMargin > 0 AndAlso _totalDf > 0 AndAlso (1 - _model.RSquare) > 0 Then
-                    _gamma = (_model.RSquare - _model.Mat.SquaredR2(RowIndex)) / _bottomMargin / ((1 - _model.RSquare) / _totalDf)
-                    _delta = 1 - DistributionFunctions.FDistributionCdf(_gamma, _bottomMargin, _totalDf)
+                If _termsLeft > 0 AndAlso _totalDf > 0 AndAlso (1 - _model.RSquare) > 0 Then
+                    _remainingF = (_model.RSquare - _model.Mat.SquaredR2(RowIndex)) / _termsLeft / ((1 - _model.RSquare) / _totalDf)
+                    _remainingFProb = 1 - DistributionFunctions.FDistributionCdf(_remainingF, _termsLeft, _totalDf)
                 End If
 
                 _rowValues(2) = ListSamples.FormatNumberValue(_model.Mat.SquaredR2(RowIndex), _model.Fmt(2))
-                _rowValues(3) = ListSamples.FormatNumberValue(_alpha, _model.Fmt(12))
-                _rowValues(4) = ListSamples.FormatNumberValue(_beta, _model.Fmt(8))
+                _rowValues(3) = ListSamples.FormatNumberValue(_stepF, _model.Fmt(12))
+                _rowValues(4) = ListSamples.FormatNumberValue(_stepFProb, _model.Fmt(8))
                 ' This is the R-squared still gained by the terms not yet entered.
                 _rowValues(5) = ListSamples.FormatNumberValue(_model.RSquare - _model.Mat.SquaredR2(RowIndex), _model.Fmt(2))
-                _rowValues(6) = ListSamples.FormatNumberValue(_gamma, _model.Fmt(12))
-                _rowValues(7) = ListSamples.FormatNumberValue(_delta, _model.Fmt(8))
+                _rowValues(6) = ListSamples.FormatNumberValue(_remainingF, _model.Fmt(12))
+                _rowValues(7) = ListSamples.FormatNumberValue(_remainingFProb, _model.Fmt(8))
 
                 Call AutoReportModule.AddModelRow(7, _model.SkipChars, _rowValues, DefaultInt, _reportState)
 

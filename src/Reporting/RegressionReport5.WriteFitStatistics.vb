@@ -120,22 +120,22 @@ Namespace Reporting
             Call AutoReportModule.Invoke(StringTable.ReadString(917969), 0, StringTable.ReadString(294819), 0, StringTable.ReadString(828110), 0, StringTable.ReadString(918874) & _model.AlphaAssumptionsStr & StringTable.ReadString(244240), 0, _reportState)
 
             ' Each classification must come just before its AppendValues call, because all five
-            ' tests share _cachedValue, _lastValue and _pageHeight.
-            Call ClassifyTestResult(_model.SWilk, _model.SWilkProb, _cachedValue, _lastValue, _model.AlphaAssumptions, _pageHeight, _model.Fmt(12), _model.Fmt(8))
-            Call AutoReportModule.AppendValues(StringTable.ReadString(918330), 0, _cachedValue, DefaultInt, _lastValue, DefaultInt, Choose(_pageHeight, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _reportState, "", 0)
+            ' tests share _statText, _probText and _testDecision.
+            Call ClassifyTestResult(_model.SWilk, _model.SWilkProb, _statText, _probText, _model.AlphaAssumptions, _testDecision, _model.Fmt(12), _model.Fmt(8))
+            Call AutoReportModule.AppendValues(StringTable.ReadString(918330), 0, _statText, DefaultInt, _probText, DefaultInt, Choose(_testDecision, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _reportState, "", 0)
 
-            Call ClassifyTestResult(_model.AD, _model.ADProb, _cachedValue, _lastValue, _model.AlphaAssumptions, _pageHeight, _model.Fmt(12), _model.Fmt(8))
-            Call AutoReportModule.AppendValues(StringTable.ReadString(842562), 0, _cachedValue, DefaultInt, _lastValue, DefaultInt, Choose(_pageHeight, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _reportState, "", 0)
+            Call ClassifyTestResult(_model.AD, _model.ADProb, _statText, _probText, _model.AlphaAssumptions, _testDecision, _model.Fmt(12), _model.Fmt(8))
+            Call AutoReportModule.AppendValues(StringTable.ReadString(842562), 0, _statText, DefaultInt, _probText, DefaultInt, Choose(_testDecision, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _reportState, "", 0)
 
-            Call ClassifyTestResult(_model.Ntd.SkewnessB1Z, _model.Ntd.Sb1Prob, _cachedValue, _lastValue, _model.AlphaAssumptions, _pageHeight, _model.Fmt(12), _model.Fmt(8))
-            Call AutoReportModule.AppendValues(StringTable.ReadString(918355), 0, _cachedValue, DefaultInt, _lastValue, DefaultInt, Choose(_pageHeight, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _reportState, "", 0)
+            Call ClassifyTestResult(_model.Ntd.SkewnessB1Z, _model.Ntd.Sb1Prob, _statText, _probText, _model.AlphaAssumptions, _testDecision, _model.Fmt(12), _model.Fmt(8))
+            Call AutoReportModule.AppendValues(StringTable.ReadString(918355), 0, _statText, DefaultInt, _probText, DefaultInt, Choose(_testDecision, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _reportState, "", 0)
 
-            Call ClassifyTestResult(_model.Ntd.KurtosisB2Z, _model.Ntd.B2prob, _cachedValue, _lastValue, _model.AlphaAssumptions, _pageHeight, _model.Fmt(12), _model.Fmt(8))
-            Call AutoReportModule.AppendValues(StringTable.ReadString(918394), 0, _cachedValue, DefaultInt, _lastValue, DefaultInt, Choose(_pageHeight, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _reportState, "", 0)
+            Call ClassifyTestResult(_model.Ntd.KurtosisB2Z, _model.Ntd.B2prob, _statText, _probText, _model.AlphaAssumptions, _testDecision, _model.Fmt(12), _model.Fmt(8))
+            Call AutoReportModule.AppendValues(StringTable.ReadString(918394), 0, _statText, DefaultInt, _probText, DefaultInt, Choose(_testDecision, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _reportState, "", 0)
 
             'Omnibus normality test
-            Call ClassifyTestResult(_model.Ntd.OmniK, _model.Ntd.OmniProb, _cachedValue, _lastValue, _model.AlphaAssumptions, _pageHeight, _model.Fmt(12), _model.Fmt(8))
-            Call AutoReportModule.AppendValues(StringTable.ReadString(1161138), 0, _cachedValue, DefaultInt, _lastValue, DefaultInt, Choose(_pageHeight, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _reportState, "", 0)
+            Call ClassifyTestResult(_model.Ntd.OmniK, _model.Ntd.OmniProb, _statText, _probText, _model.AlphaAssumptions, _testDecision, _model.Fmt(12), _model.Fmt(8))
+            Call AutoReportModule.AppendValues(StringTable.ReadString(1161138), 0, _statText, DefaultInt, _probText, DefaultInt, Choose(_testDecision, "", StringTable.ReadString(202321), StringTable.ReadString(202328)), 0, _reportState, "", 0)
 
             '******
 

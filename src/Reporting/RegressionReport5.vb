@@ -8,7 +8,7 @@ Partial Friend NotInheritable Class RegressionReport5
     Dim _sourceObject As Object
     Dim _alphaCellCount As Integer
     Dim _columnCount As Integer
-    Dim _pageIndex As Integer
+    Dim _eigenIndex As Integer
     Dim _leverageCutoff3 As Double
     Dim DefaultInt As Integer
     Dim _seedValue As Integer
@@ -22,11 +22,11 @@ Partial Friend NotInheritable Class RegressionReport5
     Dim _tickCount As Integer
     Dim TermDf As Double
     Dim SampleCount As Double
-    Dim _errorDf As Double
-    Dim _bottomMargin As Double
+    Dim _stepDf As Double
+    Dim _termsLeft As Double
     ''' <summary>
-    ''' This field is separate from _errorDf. The leading underscore makes the names distinct, even
-    ''' though Visual Basic ignores case.
+    ''' This field is separate from _stepDf, which holds the numerator df of one step of the
+    ''' sequential table.
     ''' </summary>
     Dim ErrorDf As Double
     Dim _residualDf As Double
@@ -53,7 +53,7 @@ Partial Friend NotInheritable Class RegressionReport5
     Dim RowIndex As Integer
     Dim _loopIndex As Integer
     Dim TermFound As Integer
-    Dim _fontSize As Integer
+    Dim _testErrorCode As Integer
     Dim _inputPlot As Reporting2.ScatPlotInType
     Dim _outputPlot As Reporting2.ScatPlotInType
     Dim _colorIndex As Integer
@@ -63,7 +63,7 @@ Partial Friend NotInheritable Class RegressionReport5
     Dim RowIndex2 As Integer
     Dim _columnIndex As Integer
     Dim _dpi As Integer
-    Dim _printCopies As Integer
+    Dim _rowNumber As Integer
     Dim HeaderCount As Integer
     Dim _lagResiduals() As Double
     Dim _model As PlotStructures.MRType
@@ -85,10 +85,10 @@ Partial Friend NotInheritable Class RegressionReport5
     Dim _exportPath As String
     Dim _fileName As String
     Dim _observation As AnalysisModels.MLObsType
-    Dim _alpha As Double
-    Dim _beta As Double
-    Dim _gamma As Double
-    Dim _delta As Double
+    Dim _stepF As Double
+    Dim _stepFProb As Double
+    Dim _remainingF As Double
+    Dim _remainingFProb As Double
     Dim _rulerIndex As Integer
     Dim ContributionOmega As Double
     Dim _sortedIndices() As Integer
@@ -97,14 +97,14 @@ Partial Friend NotInheritable Class RegressionReport5
     Dim _cutoffIndex As Integer
     Dim _barWidth As Integer
     Dim TermPercent As Double
-    Dim _offsetY As Double
+    Dim _previousR2 As Double
 
     Dim _currentObservation As AnalysisModels.ObservationRow
     Dim _observationRangeB As AnalysisModels.ObservationRow
     Dim _regression As Constants.RegressionType
     Dim _meanSquare As Double
     Dim _previousResidual As Double
-    Dim _chiSquare As Double
+    Dim _r2Change As Double
     Dim _labelNames() As String
     Dim _seriesNames() As String
     Dim _stdError As Double
@@ -113,16 +113,16 @@ Partial Friend NotInheritable Class RegressionReport5
     Dim _rulers() As Reporting2.RulerType
     Dim _gridColumns As Integer
     Dim _rowOffsets() As Integer
-    Dim _ratio As Double
+    Dim _sumSquaredResiduals As Double
     Dim SectionIndex As Integer
     Dim _sectionLists() As Reporting2.SectionListType
-    Dim _opacity As Double
+    Dim _sumSquaredDiffs As Double
     Dim _scatterPlots() As LegendStructures.ScatterPlotType
     Dim _subtitleText As String
     Dim _scatterMaker As Reporting2.ScatPlotMakeType
     Dim TermSumSquares As Double
     Dim _borderWidth As Integer
-    Dim _normalizedX As Double
+    Dim _decompositionTotal As Double
     Dim EvidenceTotal As Double
     Dim CumulativePercent As Double
     Dim ColumnTitles() As String
@@ -134,12 +134,12 @@ Partial Friend NotInheritable Class RegressionReport5
     Dim _currentLine As String
     Dim _clTypeText As String
 
-    Dim _cachedValue As Object
-    Dim _lastValue As Object
-    Dim _defaultValue As Object
+    Dim _statText As Object
+    Dim _probText As Object
+    Dim _correlationLimitText As Object
 
     Dim _lineSpacing As Integer
-    Dim _pageHeight As Integer
+    Dim _testDecision As Integer
 
     Dim FirstSectionLabels() As String
     Dim SecondSectionLabels() As String
