@@ -15,8 +15,8 @@ Namespace Reporting
                 If groups(idx).ArmCounts(1) = groups(idx).ArmCounts(2) Then
                     probability = 0.5
                 Else
-                    probability = groups(idx).ArmCounts(2) ^ _varianceValue
-                    probability /= groups(idx).ArmCounts(1) ^ _varianceValue + groups(idx).ArmCounts(2) ^ _varianceValue
+                    probability = groups(idx).ArmCounts(2) ^ _allocationExponent
+                    probability /= groups(idx).ArmCounts(1) ^ _allocationExponent + groups(idx).ArmCounts(2) ^ _allocationExponent
                 End If
                 ' The draw for each subject comes from the fresh uniform weights filled by
                 ' InitializeStates.
@@ -56,9 +56,9 @@ Namespace Reporting
                         ' Example: allocations 0.5 and 0.5, scale 1, deviation 1, subject 3,
                         ' counts 2 and 0. The weights are 0.5 and 1.5, which normalise to 0.25 and
                         ' 0.75.
-                        probs(armIndex) = groups(idx).Allocation(armIndex) * _scaleFactor
-                        probs(armIndex) += groups(idx).Allocation(armIndex) * _deviationValue * (subject - 1)
-                        probs(armIndex) -= groups(idx).Allocation(armIndex) * _deviationValue * groups(idx).ArmCounts(armIndex)
+                        probs(armIndex) = groups(idx).Allocation(armIndex) * _urnStartWeight
+                        probs(armIndex) += groups(idx).Allocation(armIndex) * _urnStepWeight * (subject - 1)
+                        probs(armIndex) -= groups(idx).Allocation(armIndex) * _urnStepWeight * groups(idx).ArmCounts(armIndex)
                         total += probs(armIndex)
                     Next
                     For normIndex = 1 To groups(idx).NArms
@@ -105,7 +105,7 @@ Namespace Reporting
 
         ''' <summary>
         ''' Walks the subjects in random order. It stops at the first position where an arm's
-        ''' distance from its expected count, allocation * position, exceeds _ratio * ArmSizes.
+        ''' distance from its expected count, allocation * position, exceeds _imbalanceLimit * ArmSizes.
         ''' Example: allocation 0.5, position 10, count 8, size 20, ratio 0.1 gives 3 &gt; 2, so the
         ''' walk stops and _resultFlag is cleared.
         ''' </summary>
@@ -135,7 +135,7 @@ Namespace Reporting
                     _tolerance = groups(idx).Allocation(col) * position
                     _threshold = Math.Abs(groups(idx).ArmCounts(col) - _tolerance)
                     groups(idx).Imbalance(position, col) = _threshold / groups(idx).ArmSizes(col)
-                    _stepSize = _ratio * groups(idx).ArmSizes(col)
+                    _stepSize = _imbalanceLimit * groups(idx).ArmSizes(col)
                     If _threshold > _stepSize Then
                         ' Pushing both loop variables past their limits exits both loops at once.
                         position = groups(idx).NSubjects + 1

@@ -31,7 +31,7 @@ Namespace Reporting
                 'Add the title
                 lineCount = 0
                 lineCount = lineCount + 1
-                titles(lineCount) = StringTable.ReadString(1312634) & _fontName
+                titles(lineCount) = StringTable.ReadString(1312634) & _methodName
 
                 lineCount = lineCount + 1
                 titles(lineCount) = If(_showUnits = False, StringTable.ReadString(526051), StringTable.ReadString(526078)) & StringTable.ReadString(1312683) & _reportScale

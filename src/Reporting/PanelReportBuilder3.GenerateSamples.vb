@@ -358,7 +358,7 @@ Partial Friend NotInheritable Class PanelReportBuilder3
 
 	''' <summary>
 	''' Splits rows between two categories. The threshold is 0.5 while the counts tie, otherwise
-	''' _meanValue or its complement depending on which category leads.
+	''' _biasedCoinProb or its complement depending on which category leads.
 	''' </summary>
 	Private Sub AssignPairedGroups()
 		Dim d2 As Double
@@ -369,9 +369,9 @@ Partial Friend NotInheritable Class PanelReportBuilder3
                 If .max(1) = .max(2) Then
                     d2 = 0.5
                 ElseIf .max(1) > .max(2) Then
-                    d2 = _meanValue
+                    d2 = _biasedCoinProb
                 Else
-                    d2 = (1 - _meanValue)
+                    d2 = (1 - _biasedCoinProb)
                 End If
 
                 If _weights(l3) >= d2 Then

@@ -59,40 +59,40 @@ Partial Friend NotInheritable Class PanelReportBuilder3
 		
 		_sortFlag = CInt(_panelObjects(22).V(0))
 		_repeatFlag = CInt(_panelObjects(37).V(0))
-		_footerText = CStr(_panelObjects(23).V(0))
+		_imbalanceLimitEntry = CStr(_panelObjects(23).V(0))
 		
-		If InStr(_footerText, StringTable.ReadString(29421)) > 0 Then
-			' When the footer contains the marker text, its last character is dropped and the rest
+		If InStr(_imbalanceLimitEntry, StringTable.ReadString(29421)) > 0 Then
+			' When the entry contains the marker text, its last character is dropped and the rest
 			' is read as a number out of 100. For example, 25 followed by a one-character marker
 			' gives a ratio of 0.25.
-			_ratio = Math.Abs(SpecialFunctions.ToDouble2(Left(_footerText, Len(_footerText) - 1))) / 100
-			_headerText = _footerText
+			_imbalanceLimit = Math.Abs(SpecialFunctions.ToDouble2(Left(_imbalanceLimitEntry, Len(_imbalanceLimitEntry) - 1))) / 100
+			_imbalanceLimitText = _imbalanceLimitEntry
 		Else
 			' Without the marker, a value up to 1 is taken as a fraction and a larger one as out
-			' of 100. So 0.3 and 30 both give a ratio of 0.3 and the same header text. Abs makes
+			' of 100. So 0.3 and 30 both give a ratio of 0.3 and the same limit text. Abs makes
 			' negative entries count as positive.
-			_ratio = Math.Abs(SpecialFunctions.ToDouble2(_footerText))
-			If _ratio <= 1 Then
-				_headerText = _ratio * 100 & StringTable.ReadString(29421)
+			_imbalanceLimit = Math.Abs(SpecialFunctions.ToDouble2(_imbalanceLimitEntry))
+			If _imbalanceLimit <= 1 Then
+				_imbalanceLimitText = _imbalanceLimit * 100 & StringTable.ReadString(29421)
 			Else
-				_headerText = _ratio & StringTable.ReadString(29421)
-				_ratio /= 100
+				_imbalanceLimitText = _imbalanceLimit & StringTable.ReadString(29421)
+				_imbalanceLimit /= 100
 			End If
 		End If
 		
 		' A zero ratio is rejected only for ImbalanceLimit. The other methods accept it.
-		If _panelSettings.Method = OutputModes.CalcMode.ImbalanceLimit And _ratio = 0 Then
+		If _panelSettings.Method = OutputModes.CalcMode.ImbalanceLimit And _imbalanceLimit = 0 Then
 			_errorMessage = StringTable.ReadString(1309305)
 			GoTo InputError
 		End If
 		
-		_scaleFactor = Val(_panelObjects(24).V(0))
-		_deviationValue = Val(_panelObjects(25).V(0))
-		_varianceValue = Val(_panelObjects(26).V(0))
-		_meanValue = Val(_panelObjects(27).V(0))
+		_urnStartWeight = Val(_panelObjects(24).V(0))
+		_urnStepWeight = Val(_panelObjects(25).V(0))
+		_allocationExponent = Val(_panelObjects(26).V(0))
+		_biasedCoinProb = Val(_panelObjects(27).V(0))
 		
-		' BiasedCoin needs _meanValue above 0.5 and at most 1.
-		If (_meanValue <= 0.5 Or _meanValue > 1) And _panelSettings.Method = OutputModes.CalcMode.BiasedCoin Then
+		' BiasedCoin needs _biasedCoinProb above 0.5 and at most 1.
+		If (_biasedCoinProb <= 0.5 Or _biasedCoinProb > 1) And _panelSettings.Method = OutputModes.CalcMode.BiasedCoin Then
 			_errorMessage = StringTable.ReadString(1309418)
 			GoTo InputError
 		End If
@@ -418,8 +418,8 @@ Partial Friend NotInheritable Class PanelReportBuilder3
 						If _errorMessage <> "" Then
 							GoTo InputError
 						End If
-						_fontName = StringTable.ReadString(1310913)
-						_subtitle = _fontName
+						_methodName = StringTable.ReadString(1310913)
+						_subtitle = _methodName
 						If _rowTotal = 1 Then
 							_subtitle &= StringTable.ReadString(1310952)
 						Else
@@ -430,28 +430,28 @@ Partial Friend NotInheritable Class PanelReportBuilder3
 						Next countIndex
 						_subtitle = Trim(_subtitle) & StringTable.ReadString(37224)
 					Case OutputModes.CalcMode.Simple
-						_fontName = StringTable.ReadString(1311016)
-						_subtitle = _fontName
+						_methodName = StringTable.ReadString(1311016)
+						_subtitle = _methodName
 						Call AssignGroups()
 					Case OutputModes.CalcMode.BiasedCoin
-						_fontName = StringTable.ReadString(1311061) & _meanValue & StringTable.ReadString(37224)
-						_subtitle = _fontName
+						_methodName = StringTable.ReadString(1311061) & _biasedCoinProb & StringTable.ReadString(37224)
+						_subtitle = _methodName
 						Call AssignPairedGroups()
 					Case OutputModes.CalcMode.Permuted
-						_fontName = StringTable.ReadString(1311112)
-						_subtitle = _fontName
+						_methodName = StringTable.ReadString(1311112)
+						_subtitle = _methodName
 						Call RebuildAssignments()
 					Case OutputModes.CalcMode.ImbalanceLimit
-						_fontName = StringTable.ReadString(1311141) & _headerText & StringTable.ReadString(37224)
-						_subtitle = _fontName
+						_methodName = StringTable.ReadString(1311141) & _imbalanceLimitText & StringTable.ReadString(37224)
+						_subtitle = _methodName
 						Call EvaluateThresholds()
 					Case OutputModes.CalcMode.Exponent
-						_fontName = StringTable.ReadString(1311238) & _varianceValue & StringTable.ReadString(37224)
-						_subtitle = _fontName
+						_methodName = StringTable.ReadString(1311238) & _allocationExponent & StringTable.ReadString(37224)
+						_subtitle = _methodName
 						Call SelectArm()
 					Case OutputModes.CalcMode.Urn
-						_fontName = StringTable.ReadString(1311275) & _scaleFactor & StringTable.ReadString(1311306) & _deviationValue & StringTable.ReadString(37224)
-						_subtitle = _fontName
+						_methodName = StringTable.ReadString(1311275) & _urnStartWeight & StringTable.ReadString(1311306) & _urnStepWeight & StringTable.ReadString(37224)
+						_subtitle = _methodName
 						Call ComputeWeights()
 				End Select
 				

@@ -18,7 +18,7 @@ Namespace Reporting
         Private _stepSize As Double
         Private _threshold As Double
         Private _tolerance As Double
-        Private _fontName As String
+        Private _methodName As String
         Private _subtitle As String
         Private _resultFlag As Integer
         Private _groupCount As Integer
@@ -29,14 +29,14 @@ Namespace Reporting
         Private _exportFlag As Integer
         Private _valueCount As Integer
         Private _totalCount As Integer
-        Private _meanValue As Double
-        Private _varianceValue As Double
-        Private _deviationValue As Double
-        Private _scaleFactor As Double
-        Private _headerText As String
+        Private _biasedCoinProb As Double
+        Private _allocationExponent As Double
+        Private _urnStepWeight As Double
+        Private _urnStartWeight As Double
+        Private _imbalanceLimitText As String
         Private _colorIndex As Integer
-        Private _ratio As Double
-        Private _footerText As String
+        Private _imbalanceLimit As Double
+        Private _imbalanceLimitEntry As String
         Private _sortFlag As Integer
         Private _repeatFlag As Integer
         Private _isConverged As Boolean
