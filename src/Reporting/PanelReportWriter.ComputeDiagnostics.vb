@@ -233,8 +233,8 @@ Namespace Reporting
                 ' Sorting must come before the Shapiro-Wilk and Anderson-Darling calls, because
                 ' both work on ordered residuals. The moment sums above do not depend on order.
                 Call ArraySorter.SortLeadingDoubles(_model.NumNoMissResid, _model.ArrayData.Resid)
-                Call ShapiroWilk.Shapiro(CInt(_model.NumNoMissResid), _model.ArrayData.Resid, _model.SWilk, _model.SWilkProb, Depth)
-                Call ShapiroWilk.Anderson(CInt(_model.NumNoMissResid), _model.ArrayData.Resid, 2, _model.AD, _model.ADProb, Depth)
+                Call ShapiroWilk.Shapiro(CInt(_model.NumNoMissResid), _model.ArrayData.Resid, _model.SWilk, _model.SWilkProb, TestErrorCode)
+                Call ShapiroWilk.Anderson(CInt(_model.NumNoMissResid), _model.ArrayData.Resid, 2, _model.AD, _model.ADProb, TestErrorCode)
                 Call ChartHelpers.PollForCancel()
             End If
 

@@ -171,36 +171,36 @@ Partial Friend NotInheritable Class PanelReportWriter
                         Grid(Degree, 1) = _model.Mat.CrossProductEigenvalues(Degree)
                     End If
                     ' Each predictor's variance is split over the eigenvalues as component squared
-                    ' over eigenvalue, and Distance is the total. Eigenvalues that are zero or
+                    ' over eigenvalue, and DecompositionTotal is the total. Eigenvalues that are zero or
                     ' negative are left out. Example: eigenvalues 2 and 0.5 with components 0.6
                     ' and 0.8 give 0.18 + 1.28 = 1.46.
-                    Distance = 0
-                    For PageIndex = 1 To LastIndex
+                    DecompositionTotal = 0
+                    For EigenIndex = 1 To LastIndex
                         If ReportMode = 1 Then
-                            If _model.Mat.CorrEv(PageIndex) > 0 Then
-                                Distance = Distance + (_model.Mat.CorrEvC(Degree, PageIndex) ^ 2) / _model.Mat.CorrEv(PageIndex)
+                            If _model.Mat.CorrEv(EigenIndex) > 0 Then
+                                DecompositionTotal = DecompositionTotal + (_model.Mat.CorrEvC(Degree, EigenIndex) ^ 2) / _model.Mat.CorrEv(EigenIndex)
                             End If
-                        ElseIf _model.Mat.CrossProductEigenvalues(PageIndex) > 0 Then
-                            Distance = Distance + (_model.Mat.CrossProductEigenvectors(Degree, PageIndex) ^ 2) / _model.Mat.CrossProductEigenvalues(PageIndex)
+                        ElseIf _model.Mat.CrossProductEigenvalues(EigenIndex) > 0 Then
+                            DecompositionTotal = DecompositionTotal + (_model.Mat.CrossProductEigenvectors(Degree, EigenIndex) ^ 2) / _model.Mat.CrossProductEigenvalues(EigenIndex)
                         End If
                     Next
-                    For PageIndex = 1 To LastIndex
-                        If Distance > 0 Then
+                    For EigenIndex = 1 To LastIndex
+                        If DecompositionTotal > 0 Then
                             If ReportMode = 1 Then
-                                If _model.Mat.CorrEv(PageIndex) > 0 Then
+                                If _model.Mat.CorrEv(EigenIndex) > 0 Then
                                     ' Each percentage is that predictor's term divided by
-                                    ' Distance, so a predictor's column sums to 100. With the
+                                    ' DecompositionTotal, so a predictor's column sums to 100. With the
                                     ' example above the column reads 12.3 and 87.7. Cells for
                                     ' eigenvalues that are not positive keep the 0 from the ReDim.
-                                    Grid(PageIndex, Degree + MatrixPrinter.FixedColumn) = ((_model.Mat.CorrEvC(Degree, PageIndex) ^ 2 / _model.Mat.CorrEv(PageIndex)) / Distance) * 100
+                                    Grid(EigenIndex, Degree + MatrixPrinter.FixedColumn) = ((_model.Mat.CorrEvC(Degree, EigenIndex) ^ 2 / _model.Mat.CorrEv(EigenIndex)) / DecompositionTotal) * 100
                                 End If
-                            ElseIf _model.Mat.CrossProductEigenvalues(PageIndex) > 0 Then
-                                Grid(PageIndex, Degree + MatrixPrinter.FixedColumn) = ((_model.Mat.CrossProductEigenvectors(Degree, PageIndex) ^ 2 / _model.Mat.CrossProductEigenvalues(PageIndex)) / Distance) * 100
+                            ElseIf _model.Mat.CrossProductEigenvalues(EigenIndex) > 0 Then
+                                Grid(EigenIndex, Degree + MatrixPrinter.FixedColumn) = ((_model.Mat.CrossProductEigenvectors(Degree, EigenIndex) ^ 2 / _model.Mat.CrossProductEigenvalues(EigenIndex)) / DecompositionTotal) * 100
                             End If
                         Else
                             ' When no positive eigenvalue contributes, the whole column is zero
                             ' rather than a division by zero.
-                            Grid(PageIndex, Degree + MatrixPrinter.FixedColumn) = 0
+                            Grid(EigenIndex, Degree + MatrixPrinter.FixedColumn) = 0
                         End If
                     Next
                 Next

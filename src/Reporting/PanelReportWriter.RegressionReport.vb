@@ -113,12 +113,12 @@ Partial Friend NotInheritable Class PanelReportWriter
         ReDim IndexLabels(LastIndex)
         ReDim Grid(LastIndex, 4)
         '
-        Zoom = 0
+        EigenvalueTotal = 0
         For _currentIndex = 1 To LastIndex
             If ReportMode = 1 Then
-                Zoom += _model.Mat.CorrEv(_currentIndex)
+                EigenvalueTotal += _model.Mat.CorrEv(_currentIndex)
             Else
-                Zoom += _model.Mat.CrossProductEigenvalues(_currentIndex)
+                EigenvalueTotal += _model.Mat.CrossProductEigenvalues(_currentIndex)
             End If
         Next _currentIndex
         Baseline = 0
@@ -134,8 +134,8 @@ Partial Friend NotInheritable Class PanelReportWriter
             End If
             ' If the sum is not positive, the percentage and cumulative columns stay at zero from
             ' the ReDim.
-            If Zoom > 0 Then
-                Grid(_currentIndex, 2) = Grid(_currentIndex, 1) / Zoom * 100
+            If EigenvalueTotal > 0 Then
+                Grid(_currentIndex, 2) = Grid(_currentIndex, 1) / EigenvalueTotal * 100
                 Baseline += Grid(_currentIndex, 2)
                 Grid(_currentIndex, 3) = Baseline
             End If

@@ -30,18 +30,18 @@ Partial Friend NotInheritable Class PanelReportWriter
 		' degrees of freedom, or power is not requested.
 		ComputedPower = -1.7E+308
 		If _model.FRatio <> -1.7E+308 Then
-			CurrentX = _model.NAX
+			ModelDf = _model.NAX
 			ErrorDf = _model.DFe
 			' A quantile with zero error degrees of freedom is undefined, so power is skipped.
 			If ErrorDf > 0 Then
 				' Critical F at 1 - alpha, with NAX as numerator and DFe as denominator degrees of
 				' freedom.
-				LineWidth = DistributionFunctions.FQuantile(1 - _model.AlphaTests, CurrentX, ErrorDf)
+				CriticalF = DistributionFunctions.FQuantile(1 - _model.AlphaTests, ModelDf, ErrorDf)
 				If _model.ComputePower > 0 Then
 					' Power is one minus the distribution value at the critical F, with
 					' noncentrality NAX times the F ratio; for example NAX = 3 and FRatio = 4 give
 					' 12.
-					ComputedPower = 1 - DistributionFunctions.BetaCdf(LineWidth, CurrentX, ErrorDf, CurrentX * _model.FRatio)
+					ComputedPower = 1 - DistributionFunctions.BetaCdf(CriticalF, ModelDf, ErrorDf, ModelDf * _model.FRatio)
 				End If
 			End If
 		End If

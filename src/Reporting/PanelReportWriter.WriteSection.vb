@@ -31,50 +31,50 @@ Partial Friend NotInheritable Class PanelReportWriter
 
             _rowValues(1) = _model.Mdl.XLab(_currentIndex)
 
-            MarginRight = _loopIndex ' Between D.F.
+            StepDf = _loopIndex ' Between D.F.
             ' With N = 20, NoInt = 0 and the second term, this gives 20 + 0 - 2 - 1 = 17.
-            MaxValue = _model.N + _model.Mdl.NoInt - _loopIndex - 1 ' Within D.F.
+            WithinDf = _model.N + _model.Mdl.NoInt - _loopIndex - 1 ' Within D.F.
 
             ' This is 0 on the last term, so that row's increment F and p keep the sentinel.
-            MarginBottom = _model.NAX - _loopIndex ' Numerator D.F. of rsquare increment
-            StepSize = _model.DFe
+            TermsLeft = _model.NAX - _loopIndex ' Numerator D.F. of rsquare increment
+            ResidualDf = _model.DFe
 
             ' F-Ratio
 
-            Xmin = -1.7E+308
-            Ymin = -1.7E+308
+            StepF = -1.7E+308
+            StepFProb = -1.7E+308
 
-            Xmax = -1.7E+308
-            Ymax = -1.7E+308
+            RemainingF = -1.7E+308
+            RemainingFProb = -1.7E+308
 
             ' If a degree of freedom is not positive or R-squared reaches 1, the -1.7E+308 values
             ' set above are kept and formatted into the row.
-            If MarginRight > 0 AndAlso MaxValue > 0 Then
+            If StepDf > 0 AndAlso WithinDf > 0 Then
                 If 1 - _model.Mat.SquaredR2(_currentIndex) > 0 Then
                     ' F for the cumulative R-squared, (R²/df1) / ((1-R²)/df2). With R² = 0.5, df1
                     ' = 1 and df2 = 10, this gives 0.5 / (0.5/10) = 10.
-                    Xmin = _model.Mat.SquaredR2(_currentIndex) / MarginRight / ((1 - _model.Mat.SquaredR2(_currentIndex)) / MaxValue)
-                    Ymin = 1 - DistributionFunctions.FDistributionCdf(Xmin, MarginRight, MaxValue)
+                    StepF = _model.Mat.SquaredR2(_currentIndex) / StepDf / ((1 - _model.Mat.SquaredR2(_currentIndex)) / WithinDf)
+                    StepFProb = 1 - DistributionFunctions.FDistributionCdf(StepF, StepDf, WithinDf)
 
                 End If
             End If
 
-            If MarginBottom > 0 AndAlso StepSize > 0 Then
+            If TermsLeft > 0 AndAlso ResidualDf > 0 Then
                 If 1 - _model.RSquare > 0 Then
                     ' F for the R-squared increment, ((RSquare - R²)/df1) / ((1 - RSquare)/DFe).
                     ' With RSquare = 0.6, R² = 0.5, df1 = 2 and DFe = 20, this gives 0.05 / 0.02 =
                     ' 2.5.
-                    Xmax = (_model.RSquare - _model.Mat.SquaredR2(_currentIndex)) / MarginBottom / ((1 - _model.RSquare) / StepSize)
-                    Ymax = 1 - DistributionFunctions.FDistributionCdf(Xmax, MarginBottom, StepSize)
+                    RemainingF = (_model.RSquare - _model.Mat.SquaredR2(_currentIndex)) / TermsLeft / ((1 - _model.RSquare) / ResidualDf)
+                    RemainingFProb = 1 - DistributionFunctions.FDistributionCdf(RemainingF, TermsLeft, ResidualDf)
                 End If
             End If
 
             _rowValues(2) = ListSamples.FormatNumberValue(_model.Mat.SquaredR2(_currentIndex), _model.Fmt(2))
-            _rowValues(3) = ListSamples.FormatNumberValue(Xmin, _model.Fmt(12))
-            _rowValues(4) = ListSamples.FormatNumberValue(Ymin, _model.Fmt(8)) ' p-value
+            _rowValues(3) = ListSamples.FormatNumberValue(StepF, _model.Fmt(12))
+            _rowValues(4) = ListSamples.FormatNumberValue(StepFProb, _model.Fmt(8)) ' p-value
             _rowValues(5) = ListSamples.FormatNumberValue(_model.RSquare - _model.Mat.SquaredR2(_currentIndex), _model.Fmt(2))
-            _rowValues(6) = ListSamples.FormatNumberValue(Xmax, _model.Fmt(12))
-            _rowValues(7) = ListSamples.FormatNumberValue(Ymax, _model.Fmt(8)) ' p-value
+            _rowValues(6) = ListSamples.FormatNumberValue(RemainingF, _model.Fmt(12))
+            _rowValues(7) = ListSamples.FormatNumberValue(RemainingFProb, _model.Fmt(8)) ' p-value
 
             AutoReportModule.AddModelRow(7, _model.SkipChars, _rowValues, _rowCount, HeaderInfo)
             ' The closing notes follow only the last row.

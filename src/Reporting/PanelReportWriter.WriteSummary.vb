@@ -23,14 +23,14 @@ Partial Friend NotInheritable Class PanelReportWriter
       ' model row shows it unless power is computed below.
       ComputedPower = -1.7E+308
       If (_model.FRatio <> -1.7E+308) Then
-         CurrentX = _model.NAX
+         ModelDf = _model.NAX
          ErrorDf = _model.DFe
          If (ErrorDf > 0) Then
             ' Critical F at 1 - AlphaTests with NAX and DFe degrees of freedom; power is the
             ' chance of exceeding it given NAX times the F ratio (3 df and F = 4 give 12).
-            LineWidth = DistributionFunctions.FQuantile(1 - _model.AlphaTests, CurrentX, ErrorDf)
+            CriticalF = DistributionFunctions.FQuantile(1 - _model.AlphaTests, ModelDf, ErrorDf)
             If (_model.ComputePower > 0) Then _
-               ComputedPower = 1 - DistributionFunctions.BetaCdf(LineWidth, CurrentX, ErrorDf, CurrentX * _model.FRatio)
+               ComputedPower = 1 - DistributionFunctions.BetaCdf(CriticalF, ModelDf, ErrorDf, ModelDf * _model.FRatio)
          End If
       End If
 
@@ -52,33 +52,33 @@ Partial Friend NotInheritable Class PanelReportWriter
          If (Gap = 1) Then
             ' Term SS is model SS minus the SS left by the model without it (SSModel 50, R2 0.4,
             ' SST 100 gives 10); it is clamped at 0.
-            Angle = _model.SSModel - _model.Mdl.Terms(_currentIndex).R2 * _model.SST
-            If Angle < 0 Then Angle = 0
-            Mean = If(_model.SSTotal > 0, Angle / _model.SSTotal, 0)
-            MarginLeft = _model.Mdl.Terms(_currentIndex).NumDF
-            Intercept = Angle / MarginLeft
+            TermSumSquares = _model.SSModel - _model.Mdl.Terms(_currentIndex).R2 * _model.SST
+            If TermSumSquares < 0 Then TermSumSquares = 0
+            Mean = If(_model.SSTotal > 0, TermSumSquares / _model.SSTotal, 0)
+            TermDf = _model.Mdl.Terms(_currentIndex).NumDF
+            TermMeanSquare = TermSumSquares / TermDf
             If (_model.MSError > 0) Then
-               YAxisMin = Intercept / _model.MSError
-               XAxisMin = 1 - DistributionFunctions.FDistributionCdf(YAxisMin, MarginLeft, _model.DFe)
+               TermFRatio = TermMeanSquare / _model.MSError
+               TermFProb = 1 - DistributionFunctions.FDistributionCdf(TermFRatio, TermDf, _model.DFe)
                If (_model.DFe > 0) Then
-                  LineWidth = DistributionFunctions.FQuantile(1 - _model.AlphaTests, MarginLeft, _model.DFe)
+                  CriticalF = DistributionFunctions.FQuantile(1 - _model.AlphaTests, TermDf, _model.DFe)
                   If (_model.ComputePower > 0) Then _
-                     ComputedPower = 1 - DistributionFunctions.BetaCdf(LineWidth, MarginLeft, _model.DFe, MarginLeft * YAxisMin)
+                     ComputedPower = 1 - DistributionFunctions.BetaCdf(CriticalF, TermDf, _model.DFe, TermDf * TermFRatio)
                End If
             Else
                ' Without a positive error mean square there is no F-test, so F, p and power get
                ' the marker.
-               YAxisMin = -1.7E+308 : XAxisMin = -1.7E+308 : ComputedPower = -1.7E+308
+               TermFRatio = -1.7E+308 : TermFProb = -1.7E+308 : ComputedPower = -1.7E+308
             End If
             ' Slots 1 to 8 hold the row; slot 0 is not used.
             ReDim _rowValues(8)
             _rowValues(1) = _model.Mdl.Terms(_currentIndex).NameCase
-            _rowValues(2) = MarginLeft
+            _rowValues(2) = TermDf
             _rowValues(3) = ListSamples.FormatNumberValue(Mean, _model.Fmt(2))
-            _rowValues(4) = ListSamples.FormatNumberValue(Angle, _model.Fmt(6))
-            _rowValues(5) = ListSamples.FormatNumberValue(Intercept, _model.Fmt(6))
-            _rowValues(6) = ListSamples.FormatNumberValue(YAxisMin, _model.Fmt(12))
-            _rowValues(7) = ListSamples.FormatNumberValue(XAxisMin, _model.Fmt(8))
+            _rowValues(4) = ListSamples.FormatNumberValue(TermSumSquares, _model.Fmt(6))
+            _rowValues(5) = ListSamples.FormatNumberValue(TermMeanSquare, _model.Fmt(6))
+            _rowValues(6) = ListSamples.FormatNumberValue(TermFRatio, _model.Fmt(12))
+            _rowValues(7) = ListSamples.FormatNumberValue(TermFProb, _model.Fmt(8))
             ' The power cell is blank when IsVisible is set, matching the model row.
             _rowValues(8) = If(IsVisible, "", ListSamples.FormatNumberValue(ComputedPower, _model.Fmt(8)))
             Call AutoReportModule.AddModelRow(8, _model.SkipChars, _rowValues, _rowCount, HeaderInfo)

@@ -8,7 +8,7 @@ Namespace Reporting
         ''' </summary>
         Private RowCount As Integer
         Private ColumnCount As Integer
-        Private PageIndex As Integer
+        Private EigenIndex As Integer
         ''' <summary>
         ''' Scale starts at 0.0. Dividing a Double by it gives Infinity or NaN rather than raising
         ''' an exception, so the division itself does not reveal an unset scale.
@@ -26,13 +26,13 @@ Namespace Reporting
 
         Private Width As Integer
         Private Height As Integer
-        Private MarginLeft As Double
-        Private CurrentX As Double
-        Private MarginRight As Double
-        Private MarginBottom As Double
+        Private TermDf As Double
+        Private ModelDf As Double
+        Private StepDf As Double
+        Private TermsLeft As Double
         Private ErrorDf As Double
-        Private MaxValue As Double
-        Private StepSize As Double
+        Private WithinDf As Double
+        Private ResidualDf As Double
         ''' <summary>
         ''' Matrix is two-dimensional and Nothing until assigned; GetUpperBound(0) gives its last
         ''' row index and GetUpperBound(1) its last column index.
@@ -40,9 +40,9 @@ Namespace Reporting
         Private Matrix(,) As Double
         Private Offset As Double
         Private ReportMode As Integer
-        Private LineWidth As Double
-        Private XAxisMin As Double
-        Private YAxisMin As Double
+        Private CriticalF As Double
+        Private TermFProb As Double
+        Private TermFRatio As Double
         Private _panelForm As ZENDEZO.PanelFrm
         Private ValueInfo As Values.ValueType
         Private Result As Double
@@ -55,7 +55,7 @@ Namespace Reporting
         Private _currentIndex As Integer
         Private _loopIndex As Integer
         Private Gap As Integer
-        Private Depth As Integer
+        Private TestErrorCode As Integer
         ''' <summary>
         ''' Input and output scatter settings share one type.
         ''' </summary>
@@ -81,7 +81,7 @@ Namespace Reporting
         Private Slope As Double
         Private Name As String
         Private SubModel As LogLinearModels.MRSubMDLType
-        Private Intercept As Double
+        Private TermMeanSquare As Double
         Private MatrixPrinter As MatrixPrintHelpers.MatPrintType
         Private Alignment As Integer
         Private Spacing As Integer
@@ -93,10 +93,10 @@ Namespace Reporting
         Private Footer As String
         Private Header As String
         Private Observations As AnalysisModels.MLObsType
-        Private Xmin As Double
-        Private Ymin As Double
-        Private Xmax As Double
-        Private Ymax As Double
+        Private StepF As Double
+        Private StepFProb As Double
+        Private RemainingF As Double
+        Private RemainingFProb As Double
         Private Iteration As Integer
         Private ComputedPower As Double
         Private Indices() As Integer
@@ -127,10 +127,10 @@ Namespace Reporting
         Private ScatterPlots() As LegendStructures.ScatterPlotType
         Private Legend As String
         Private ScatterBuilder As Reporting2.ScatPlotMakeType
-        Private Angle As Double
+        Private TermSumSquares As Double
         Private Segment As Integer
-        Private Distance As Double
-        Private Zoom As Double
+        Private DecompositionTotal As Double
+        Private EigenvalueTotal As Double
         Private Baseline As Double
         Private Lines() As String
         Private TextLine As LegendStructures.TextLineStructure
