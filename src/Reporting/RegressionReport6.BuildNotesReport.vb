@@ -23,25 +23,25 @@ Partial Friend NotInheritable Class RegressionReport6
 
             TableRowCount = TableRowCount + 1
             _rowValues2(1) = _model.Mdl.XLab(_rowIndex)
-            _rowNumber = _blockIndex
+            _stepDf = _blockIndex
             ' The denominator df shrinks as the block index grows, and NoInt adds one. For
             ' example, N = 50, NoInt = 0 and block 2 give 50 + 0 - 2 - 1 = 47.
-            _leftMargin = _model.N + _model.Mdl.NoInt - _blockIndex - 1
+            _withinDf = _model.N + _model.Mdl.NoInt - _blockIndex - 1
             _remainingDf = _model.NAX - _blockIndex
             _errorDf = _model.DFe
             ' Every row resets these sentinels, so a row whose guard fails never shows the
             ' previous predictor's F or p values.
-            _axisMin = -1.7E+308
-            _axisMax = -1.7E+308
-            _axisStep = -1.7E+308
+            _stepF = -1.7E+308
+            _stepFProb = -1.7E+308
+            _remainingF = -1.7E+308
             _changeProbability = -1.7E+308
 
-            If _rowNumber > 0 AndAlso _leftMargin > 0 Then
+            If _stepDf > 0 AndAlso _withinDf > 0 Then
                 ' This guard skips the F test when R-squared is 1, which would divide by zero. For
                 ' example, R-squared 0.3 with df 2 and 47 gives (0.3/2)/(0.7/47) ≈ 10.07.
                 If 1 - _model.Mat.SquaredR2(_rowIndex) > 0 Then
-                    _axisMin = _model.Mat.SquaredR2(_rowIndex) / _rowNumber / ((1 - _model.Mat.SquaredR2(_rowIndex)) / _leftMargin)
-                    _axisMax = 1 - DistributionFunctions.FDistributionCdf(_axisMin, _rowNumber, _leftMargin)
+                    _stepF = _model.Mat.SquaredR2(_rowIndex) / _stepDf / ((1 - _model.Mat.SquaredR2(_rowIndex)) / _withinDf)
+                    _stepFProb = 1 - DistributionFunctions.FDistributionCdf(_stepF, _stepDf, _withinDf)
                 End If
             End If
 
@@ -50,16 +50,16 @@ Partial Friend NotInheritable Class RegressionReport6
                     ' This tests the R-squared still to be gained from the remaining NAX minus
                     ' block predictors against the full-model error. For example, (0.5 - 0.3)/2
                     ' divided by (0.5/45) gives 9.0.
-                    _axisStep = (_model.RSquare - _model.Mat.SquaredR2(_rowIndex)) / _remainingDf / ((1 - _model.RSquare) / _errorDf)
-                    _changeProbability = 1 - DistributionFunctions.FDistributionCdf(_axisStep, _remainingDf, _errorDf)
+                    _remainingF = (_model.RSquare - _model.Mat.SquaredR2(_rowIndex)) / _remainingDf / ((1 - _model.RSquare) / _errorDf)
+                    _changeProbability = 1 - DistributionFunctions.FDistributionCdf(_remainingF, _remainingDf, _errorDf)
                 End If
             End If
 
             _rowValues2(2) = ListSamples.FormatNumberValue(_model.Mat.SquaredR2(_rowIndex), _model.Fmt(2))
-            _rowValues2(3) = ListSamples.FormatNumberValue(_axisMin, _model.Fmt(12))
-            _rowValues2(4) = ListSamples.FormatNumberValue(_axisMax, _model.Fmt(8))
+            _rowValues2(3) = ListSamples.FormatNumberValue(_stepF, _model.Fmt(12))
+            _rowValues2(4) = ListSamples.FormatNumberValue(_stepFProb, _model.Fmt(8))
             _rowValues2(5) = ListSamples.FormatNumberValue(_model.RSquare - _model.Mat.SquaredR2(_rowIndex), _model.Fmt(2))
-            _rowValues2(6) = ListSamples.FormatNumberValue(_axisStep, _model.Fmt(12))
+            _rowValues2(6) = ListSamples.FormatNumberValue(_remainingF, _model.Fmt(12))
             _rowValues2(7) = ListSamples.FormatNumberValue(_changeProbability, _model.Fmt(8))
 
             Call AutoReportModule.AddModelRow(7, _model.SkipChars, _rowValues2, ZeroPad, _reportWriter)

@@ -8,8 +8,8 @@ Partial Friend NotInheritable Class RegressionReport6
 		_model.P = _model.NAX + 1.0# - _model.Mdl.NoInt
 		_model.NP = _model.N - _model.P
 		_model.NP1 = _model.N - _model.P - 1.0#
-		_scaleFactor = 0.0#
-		_padding = 0.0#
+		_sumSquaredResiduals = 0.0#
+		_sumSquaredDiffs = 0.0#
 		If _model.N > 0 Then
 			' Example: P = 3, N = 50 gives 0.12, 0.18 and 0.49. With N = 0 the 100 values avoid
 			' division by zero.
@@ -26,7 +26,7 @@ Partial Friend NotInheritable Class RegressionReport6
 		_model.Press = 0.0#
 		_model.PressAbs = 0.0#
 		_model.SumAbsResid = 0.0#
-		_smoothing = -1.7E+308
+		_previousResidual = -1.7E+308
 		'Determine how to calculate modified DFBETA statistic
 		If _panelObjects(230).V(0) > 0 Then
 			_model.DfBetasFlag = 1
@@ -111,14 +111,14 @@ Partial Friend NotInheritable Class RegressionReport6
 					_ratio = _observation.Stat.PressResid
 					_model.PressAbs = _model.PressAbs + Math.Abs(_observation.Stat.PressResid)
 					_model.Press = _model.Press + _observation.Stat.PressResid ^ 2.0#
-					_scaleFactor = _scaleFactor + _observation.Stat.Resid ^ 2.0#
-					' _smoothing holds the previous included residual. The sentinel means none
+					_sumSquaredResiduals = _sumSquaredResiduals + _observation.Stat.Resid ^ 2.0#
+					' _previousResidual holds the previous included residual. The sentinel means none
 					' yet, so the first term adds no difference.
-					If _smoothing <> -1.7E+308 Then
+					If _previousResidual <> -1.7E+308 Then
 						'Sum of the squares of the successive differences of residuals
-						_padding = _padding + (_observation.Stat.Resid - _smoothing) ^ 2.0#
+						_sumSquaredDiffs = _sumSquaredDiffs + (_observation.Stat.Resid - _previousResidual) ^ 2.0#
 					End If
-					_smoothing = _observation.Stat.Resid
+					_previousResidual = _observation.Stat.Resid
 				End If
 				If _observation.Stat.Resid <> -1.7E+308 Then
 					_model.NumNoMissResid = _model.NumNoMissResid + 1
@@ -257,10 +257,10 @@ Partial Friend NotInheritable Class RegressionReport6
 		End If
 
 		'Durbin-Watson
-		If Math.Abs(_scaleFactor) > GlobalSettings.ChartScale Then
+		If Math.Abs(_sumSquaredResiduals) > GlobalSettings.ChartScale Then
 			' Example: residuals 1, -1, 1 give differences squared 4 + 4 = 8 over a sum of squares
 			' of 3, so DW = 2.67.
-			_model.DW.DW = _padding / _scaleFactor
+			_model.DW.DW = _sumSquaredDiffs / _sumSquaredResiduals
 		Else
 			_model.DW.DW = -1.7E+308
 		End If

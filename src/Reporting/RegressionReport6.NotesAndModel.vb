@@ -107,12 +107,12 @@ Namespace Reporting
             ' Both arrays are 1-based, so index 0 stays unused.
             ReDim _captionLines(_lastRow)
             ReDim _covariance(_lastRow, 4)
-            _depth = 0.0#
+            _eigenvalueTotal = 0.0#
             For _rowIndex = 1 To _lastRow
                 If _reportMode = 1 Then
-                    _depth += _model.Mat.CorrEv(_rowIndex)
+                    _eigenvalueTotal += _model.Mat.CorrEv(_rowIndex)
                 Else
-                    _depth += _model.Mat.CrossProductEigenvalues(_rowIndex)
+                    _eigenvalueTotal += _model.Mat.CrossProductEigenvalues(_rowIndex)
                 End If
             Next
             ' These are reset on every call so a second report does not add to the first.
@@ -127,8 +127,8 @@ Namespace Reporting
                 End If
                 ' If the eigenvalues do not sum above zero, the percent and cumulative columns
                 ' keep the zeros that ReDim gave them.
-                If _depth > 0.0# Then
-                    _covariance(_rowIndex, 2) = _covariance(_rowIndex, 1) / _depth * 100.0#
+                If _eigenvalueTotal > 0.0# Then
+                    _covariance(_rowIndex, 2) = _covariance(_rowIndex, 1) / _eigenvalueTotal * 100.0#
                     _cumulativePercent += _covariance(_rowIndex, 2)
                     _covariance(_rowIndex, 3) = _cumulativePercent
                 End If

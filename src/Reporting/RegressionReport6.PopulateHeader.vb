@@ -6,7 +6,7 @@ Partial Friend NotInheritable Class RegressionReport6
         'This is the reporting phase
         'We are doing needed computations and display the results.
         _reportWriter.Ptt.Title = StringTable.ReadString(1326478)
-        _exportWidth = RegressionEngine.CountLongLabelsInRange(_model.NAX, _model.Mdl.NoInt, _model.Indices, _model.Mdl.XLab, _model.SkipChars)
+        _longLabelCount = RegressionEngine.CountLongLabelsInRange(_model.NAX, _model.Mdl.NoInt, _model.Indices, _model.Mdl.XLab, _model.SkipChars)
         _reportWriter.Ptt.Line1a = StringTable.ReadString(838095)
 
         _reportWriter.Ptt.Line1b = _model.Mdl.VLab(_model.YPos)

@@ -24,13 +24,13 @@ Partial Friend NotInheritable Class RegressionReport6
 	Private _width As Integer
 	Private _height As Integer
 	'CB.  Equation Variables
-	Private _rowNumber As Double
+	Private _stepDf As Double
 	Private _remainingDf As Double
 	''' <summary>
 	''' Being Double, a zero value here makes division by it return Infinity or NaN instead of
 	''' raising an error, so a zero check must come before dividing.
 	''' </summary>
-	Private _leftMargin As Double
+	Private _withinDf As Double
 	Private _errorDf As Double
 	'CC.  Matrix and Array Variables
 	Private _gridValues(,) As Double
@@ -75,7 +75,7 @@ Partial Friend NotInheritable Class RegressionReport6
 	'Log file and other output variables
 	Private _reportColumns As Integer
 	Private _lineCount2 As Integer
-	Private _exportWidth As Integer
+	Private _longLabelCount As Integer
 	Private _exportHeight As Integer
 	Private _exportDpi As Integer
 	Private _exportQuality As Integer
@@ -85,9 +85,9 @@ Partial Friend NotInheritable Class RegressionReport6
 	Private _captionText As String
 	'  Multiple Logistic Regression Specific Variables
 	Private _mlObservation As AnalysisModels.MLObsType
-	Private _axisMin As Double
-	Private _axisMax As Double
-	Private _axisStep As Double
+	Private _stepF As Double
+	Private _stepFProb As Double
+	Private _remainingF As Double
 	Private _changeProbability As Double
 	Private _cycleCount As Integer
 	Private ResidualPower As Double
@@ -104,7 +104,7 @@ Partial Friend NotInheritable Class RegressionReport6
 	Private _secondarySeries As AnalysisModels.ObservationRow
 	Private _regressionModel As Constants.RegressionType
 	Private _noiseLevel As Double
-	Private _smoothing As Double
+	Private _previousResidual As Double
 	Private _gainFactor As Double
 	'Correlations Variables
 	Private _labelNames2() As String
@@ -117,10 +117,10 @@ Partial Friend NotInheritable Class RegressionReport6
 	Private _rulers() As Reporting2.RulerType
 	Private _maxRetries As Integer
 	Private _rankOrder() As Integer
-	Private _scaleFactor As Double
+	Private _sumSquaredResiduals As Double
 	Private _sectionCount As Integer
 	Private _sections() As Reporting2.SectionListType
-	Private _padding As Double
+	Private _sumSquaredDiffs As Double
 	'Structures for Subroutine Parameters
 	Private _scatterPlots() As LegendStructures.ScatterPlotType
 	Private _sourceName As String
@@ -128,7 +128,7 @@ Partial Friend NotInheritable Class RegressionReport6
 	Private TermSumSquares As Double
 	Private _pointCount As Integer
 	Private _azimuth As Double
-	Private _depth As Double
+	Private _eigenvalueTotal As Double
 	Private _cumulativePercent As Double
 	Private _tagNames() As String
 	Private _textLine As LegendStructures.TextLineStructure
