@@ -129,8 +129,8 @@ Namespace Reporting
             For _rowsCompleted = 1 To _linReg.YCount
                 _linReg = _linRegBackup.Clone()
                 _sectionACount = 0
-                _depth = 0
-                _maxDepth = 0
+                _residualChartCount = 0
+                _sequenceChartCount = 0
                 _sectionDCount = 0
                 _outputCount = 0
                 _linReg.ZWarn = 0
@@ -228,9 +228,9 @@ Namespace Reporting
                         _spParams.ShowNoInt = .ShowNoInt
                         _spParams.OutMsg = StringTable.ReadString(931663)
                     End With
-                    ' The residual, absolute residual and studentized charts share the _depth
+                    ' The residual, absolute residual and studentized charts share the _residualChartCount
                     ' counter and _noteLabels.
-                    PlotRenderer3.ShowScatterPlotDialog(_spParams, residPoints, _depth, _noteLabels, _panelObjects(75).V(0), _panel)
+                    PlotRenderer3.ShowScatterPlotDialog(_spParams, residPoints, _residualChartCount, _noteLabels, _panelObjects(75).V(0), _panel)
                 End If
                 If _panelObjects(43).V(0) <> 0 Then
                     _spParams.EditInteractive = _panelObjects(65).V(0)
@@ -251,7 +251,7 @@ Namespace Reporting
                         _spParams.ShowNoInt = .ShowNoInt
                         _spParams.OutMsg = StringTable.ReadString(981193)
                     End With
-                    PlotRenderer3.ShowScatterPlotDialog(_spParams, absPoints, _depth, _noteLabels, _panelObjects(64).V(0), _panel)
+                    PlotRenderer3.ShowScatterPlotDialog(_spParams, absPoints, _residualChartCount, _noteLabels, _panelObjects(64).V(0), _panel)
                 End If
                 If _panelObjects(44).V(0) <> 0 Then
                     _spParams.EditInteractive = _panelObjects(111).V(0)
@@ -272,7 +272,7 @@ Namespace Reporting
                         _spParams.ShowNoInt = .ShowNoInt
                         _spParams.OutMsg = StringTable.ReadString(981265)
                     End With
-                    PlotRenderer3.ShowScatterPlotDialog(_spParams, studentPoints, _depth, _noteLabels, _panelObjects(68).V(0), _panel)
+                    PlotRenderer3.ShowScatterPlotDialog(_spParams, studentPoints, _residualChartCount, _noteLabels, _panelObjects(68).V(0), _panel)
                 End If
                 If _panelObjects(45).V(0) <> 0 Then
                     _spParams.EditInteractive = _panelObjects(115).V(0)
@@ -296,7 +296,7 @@ Namespace Reporting
                         _spParams.ShowNoInt = .ShowNoInt
                         _spParams.OutMsg = StringTable.ReadString(981333)
                     End With
-                    PlotRenderer3.ShowScatterPlotDialog(_spParams, seqPoints, _maxDepth, _sectionCTexts, _panelObjects(114).V(0), _panel)
+                    PlotRenderer3.ShowScatterPlotDialog(_spParams, seqPoints, _sequenceChartCount, _sectionCTexts, _panelObjects(114).V(0), _panel)
                 End If
                 If _panelObjects(46).V(0) <> 0 Then
                     _spParams.EditInteractive = _panelObjects(119).V(0)

@@ -14,7 +14,7 @@ Namespace Reporting
 
             _rSquared = _linReg.SampleCount - _alpha - 1
 
-            _marginValue = 0
+            _dwDenominator = 0
 
             _partialSum = 0
 
@@ -147,7 +147,7 @@ Namespace Reporting
 
                     _linReg.Press = _linReg.Press + _currentRow.IntervalStdError * _ridgeValue * _ridgeValue
 
-                    _marginValue = _marginValue + _currentRow.IntervalStdError * _currentRow.IntervalMean * _currentRow.IntervalMean
+                    _dwDenominator = _dwDenominator + _currentRow.IntervalStdError * _currentRow.IntervalMean * _currentRow.IntervalMean
 
                     ' _tStatistic starts at the missing marker, so the first qualifying row adds
                     ' no difference term. Later rows add the squared change from the previous
@@ -374,9 +374,9 @@ Namespace Reporting
 
             ' Near-zero residual sum of squares leaves Durbin-Watson undefined, so ZWarn is raised
             ' instead.
-            If System.Math.Abs(_marginValue) > GlobalSettings.ChartScale Then
+            If System.Math.Abs(_dwDenominator) > GlobalSettings.ChartScale Then
 
-                _linReg.DurbinWatsonTest.DW = _partialSum / _marginValue
+                _linReg.DurbinWatsonTest.DW = _partialSum / _dwDenominator
 
             Else
 

@@ -114,18 +114,18 @@ Namespace Reporting
             ' FirstSectionTitle to 1 before calling SyncState. The shared _sectionCount,
             ' _sectionTitles, _rulers and _sectionLists pass from one call to the next. A count of
             ' zero or less skips its block.
-            If _depth > 0 Then
+            If _residualChartCount > 0 Then
                 StyleMapper.AppendLine(_panel.RichTextBox_Notes, StringTable.ReadString(982094))
                 _reportState.PictureSizeFlag = _linReg.PictureSizeFlag
                 _reportState.FirstSectionTitle = 1
-                AutoReportModule.SyncState(_depth, StringTable.ReadString(1159223), 4, 4, 21, _noteLabels, _sectionCount, _sectionTitles, _rulers, _sectionLists, _reportState)
+                AutoReportModule.SyncState(_residualChartCount, StringTable.ReadString(1159223), 4, 4, 21, _noteLabels, _sectionCount, _sectionTitles, _rulers, _sectionLists, _reportState)
             End If
 
-            If _maxDepth > 0 Then
+            If _sequenceChartCount > 0 Then
                 StyleMapper.AppendLine(_panel.RichTextBox_Notes, StringTable.ReadString(1159264))
                 _reportState.PictureSizeFlag = _linReg.PictureSizeFlag
                 _reportState.FirstSectionTitle = 1
-                AutoReportModule.SyncState(_maxDepth, StringTable.ReadString(1159293), 4, 4, 21, _sectionCTexts, _sectionCount, _sectionTitles, _rulers, _sectionLists, _reportState)
+                AutoReportModule.SyncState(_sequenceChartCount, StringTable.ReadString(1159293), 4, 4, 21, _sectionCTexts, _sectionCount, _sectionTitles, _rulers, _sectionLists, _reportState)
             End If
 
             If _sectionDCount > 0 Then

@@ -61,8 +61,8 @@ Partial Friend NotInheritable Class RegressionReport7
 	Dim _normTest As NormalityTests.NormTestType
 	Dim _modelCount As Integer
 	Dim _sectionACount As Integer
-	Dim _depth As Integer
-	Dim _maxDepth As Integer
+	Dim _residualChartCount As Integer
+	Dim _sequenceChartCount As Integer
 	Dim _sectionDCount As Integer
 	Dim _outputCount As Integer
 	Dim _rowsTotal As Integer
@@ -95,7 +95,7 @@ Partial Friend NotInheritable Class RegressionReport7
 	Dim _rulers() As Reporting2.RulerType
 	Dim ThresholdUpper As Double
 	Dim ProbabilityUpper As Double
-	Dim _marginValue As Double
+	Dim _dwDenominator As Double
 	Dim _sectionCount As Integer
 	Dim _sectionLists() As Reporting2.SectionListType
 	Dim Values() As Object
