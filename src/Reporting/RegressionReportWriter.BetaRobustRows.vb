@@ -70,7 +70,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
         ' probability call below depends on it.
         _modelResult.df = _modelResult.DFe
         AutoReportModule.WriteSectionList(145, 13, _lineCount, _sections)
-        _colorName = ""
+        _equationText = ""
         ' Rows run in the order given by Indices, from NoInt to NAX, so _termNumber is the term
         ' index, not the row position.
         For _alphaIndex = _modelResult.Mdl.NoInt To _modelResult.NAX
@@ -105,16 +105,16 @@ Partial Friend NotInheritable Class RegressionReportWriter
                 ' Term 0 starts the equation with the bare coefficient and replaces whatever text
                 ' had been built before it.
                 If _termNumber = 0 Then
-                    _colorName = _modelResult.Mat.Beta(_termNumber)
+                    _equationText = _modelResult.Mat.Beta(_termNumber)
                 Else
-                    If Len(_colorName) = 0 Then
-                        _colorName = _modelResult.Mat.Beta(_termNumber) & StringTable.ReadString(195739) & _modelResult.Mdl.XLab(_termNumber)
+                    If Len(_equationText) = 0 Then
+                        _equationText = _modelResult.Mat.Beta(_termNumber) & StringTable.ReadString(195739) & _modelResult.Mdl.XLab(_termNumber)
                     Else
                         ' Non-negative coefficients get a joining string first; negative ones are
                         ' appended as they are, so their own minus sign from number-to-text
                         ' conversion acts as the joiner.
-                        If _modelResult.Mat.Beta(_termNumber) >= 0 Then _colorName = _colorName & StringTable.ReadString(393449)
-                        _colorName = _colorName & _modelResult.Mat.Beta(_termNumber) & StringTable.ReadString(195739) & _modelResult.Mdl.XLab(_termNumber)
+                        If _modelResult.Mat.Beta(_termNumber) >= 0 Then _equationText = _equationText & StringTable.ReadString(393449)
+                        _equationText = _equationText & _modelResult.Mat.Beta(_termNumber) & StringTable.ReadString(195739) & _modelResult.Mdl.XLab(_termNumber)
                     End If
                 End If
             End If
@@ -124,9 +124,9 @@ Partial Friend NotInheritable Class RegressionReportWriter
         If _panelObjects(242).V(0) <> 0 Then
             'write the regression equation
             AutoReportModule.SetReportTitleOnly(StringTable.ReadString(955085), 0, _headerState)
-            AutoReportModule.WriteTextLine(_colorName, 0, _headerState, False, "", StringTable.ReadString(50523), 0)
+            AutoReportModule.WriteTextLine(_equationText, 0, _headerState, False, "", StringTable.ReadString(50523), 0)
             ' The text is cleared after writing so the next pass starts with an empty equation.
-            _colorName = ""
+            _equationText = ""
             AutoReportModule.ApplyKeepTogetherLayout(_headerState, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
         End If
     End Sub

@@ -123,14 +123,14 @@ Partial Friend NotInheritable Class RegressionReportWriter
                     _resultMatrix(_outerIndex, 1) = _modelResult.Mat.CrossProductEigenvalues(_outerIndex)
                 End If
                 '  Compute the percent of variance explained
-                _cellWidth = 0.0#
+                _decompositionTotal = 0.0#
 
                 For _innerIndex = 1 To _endIndex
                     '  Select the correct eigenvector matrix
                     If _matrixKind = 1 Then
-                        If _modelResult.Mat.CorrEv(_innerIndex) > 0.0# Then _cellWidth = _cellWidth + (_modelResult.Mat.CorrEvC(_outerIndex, _innerIndex)) ^ 2 / _modelResult.Mat.CorrEv(_innerIndex)
+                        If _modelResult.Mat.CorrEv(_innerIndex) > 0.0# Then _decompositionTotal = _decompositionTotal + (_modelResult.Mat.CorrEvC(_outerIndex, _innerIndex)) ^ 2 / _modelResult.Mat.CorrEv(_innerIndex)
                     Else
-                        If _modelResult.Mat.CrossProductEigenvalues(_innerIndex) > 0.0# Then _cellWidth = _cellWidth + (_modelResult.Mat.CrossProductEigenvectors(_outerIndex, _innerIndex)) ^ 2 / _modelResult.Mat.CrossProductEigenvalues(_innerIndex)
+                        If _modelResult.Mat.CrossProductEigenvalues(_innerIndex) > 0.0# Then _decompositionTotal = _decompositionTotal + (_modelResult.Mat.CrossProductEigenvectors(_outerIndex, _innerIndex)) ^ 2 / _modelResult.Mat.CrossProductEigenvalues(_innerIndex)
                     End If
                 Next _innerIndex
 
@@ -139,14 +139,14 @@ Partial Friend NotInheritable Class RegressionReportWriter
                 ' 1.25, so the column shows 80 and 20.
                 For _innerIndex = 1 To _endIndex
                     '  Select the correct Eigenvalue vector
-                    If _cellWidth > 0.0# Then
+                    If _decompositionTotal > 0.0# Then
                         '  Select the correct eigenvector matrix
                         If _matrixKind = 1 Then
                             ' Rows follow eigenvalues (_innerIndex) and columns follow predictors
                             ' (_outerIndex), the transpose of the eigenvector indexing.
-                            If _modelResult.Mat.CorrEv(_innerIndex) > 0.0# Then _resultMatrix(_innerIndex, _outerIndex + _matPrinter.FixedColumn) = ((_modelResult.Mat.CorrEvC(_outerIndex, _innerIndex)) ^ 2 / _modelResult.Mat.CorrEv(_innerIndex)) / _cellWidth * 100.0#
+                            If _modelResult.Mat.CorrEv(_innerIndex) > 0.0# Then _resultMatrix(_innerIndex, _outerIndex + _matPrinter.FixedColumn) = ((_modelResult.Mat.CorrEvC(_outerIndex, _innerIndex)) ^ 2 / _modelResult.Mat.CorrEv(_innerIndex)) / _decompositionTotal * 100.0#
                         Else
-                            If _modelResult.Mat.CrossProductEigenvalues(_innerIndex) > 0.0# Then _resultMatrix(_innerIndex, _outerIndex + _matPrinter.FixedColumn) = ((_modelResult.Mat.CrossProductEigenvectors(_outerIndex, _innerIndex)) ^ 2 / _modelResult.Mat.CrossProductEigenvalues(_innerIndex)) / _cellWidth * 100.0#
+                            If _modelResult.Mat.CrossProductEigenvalues(_innerIndex) > 0.0# Then _resultMatrix(_innerIndex, _outerIndex + _matPrinter.FixedColumn) = ((_modelResult.Mat.CrossProductEigenvectors(_outerIndex, _innerIndex)) ^ 2 / _modelResult.Mat.CrossProductEigenvalues(_innerIndex)) / _decompositionTotal * 100.0#
                         End If
                     Else
                         '  If the sum is zero return zeros
@@ -175,7 +175,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
             AutoReportModule.WriteSectionList(COA1, COL1, _lineCount, _sections)
             ' This holds the previous R-squared. Starting it at 0 makes the first change equal to
             ' the first R-squared: R2 values 0.40 and 0.55 give changes 0.40 and 0.15.
-            _pageScale = 0.0#
+            _previousR2 = 0.0#
 
             For _termNumber = 1 To _modelResult.SSMaxVars
                 ' _headerWritten is never reset inside the loop, so the title, rulers and both
@@ -195,11 +195,11 @@ Partial Friend NotInheritable Class RegressionReportWriter
                 _rowValues2(2) = _modelResult.PS(_termNumber).NumXs
                 _rowValues2(3) = ListSamples.FormatNumberValue(_modelResult.PS(_termNumber).R2, _modelResult.FmtCorr)
 
-                ' This must be read before _pageScale is overwritten on the next line; reversing
+                ' This must be read before _previousR2 is overwritten on the next line; reversing
                 ' the two lines would make every change 0.
-                _lineSpacing = _modelResult.PS(_termNumber).R2 - _pageScale
-                _pageScale = _modelResult.PS(_termNumber).R2
-                _rowValues2(4) = ListSamples.FormatNumberValue(_lineSpacing, _modelResult.FmtCorr)
+                _r2Change = _modelResult.PS(_termNumber).R2 - _previousR2
+                _previousR2 = _modelResult.PS(_termNumber).R2
+                _rowValues2(4) = ListSamples.FormatNumberValue(_r2Change, _modelResult.FmtCorr)
                 AutoReportModule.AppendValues(_rowValues2(1), 0, _rowValues2(2), 0, _rowValues2(3), _doubleFlag, _rowValues2(4), _doubleFlag, _headerState, "", 0)
             Next _termNumber
 

@@ -204,9 +204,9 @@ Partial Friend NotInheritable Class RegressionReportWriter
                         End With
 
                     Case 3
-                        ' Rows whose predicted value is not above _leftMargin are left out of this
+                        ' Rows whose predicted value is not above _predictedCutoff are left out of this
                         ' plot.
-                        If (_currentRow.Curve.PredV > _leftMargin) Then
+                        If (_currentRow.Curve.PredV > _predictedCutoff) Then
                             IsRowUsed = IsRowUsed + 1
                             With plgrafArray(IsRowUsed)
                                 .Y = _currentRow.Curve.uResid
@@ -242,7 +242,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
 
                     Case 6
                         ' The same predicted-value cutoff as in case 3 applies here.
-                        If (_currentRow.Curve.PredV > _leftMargin) Then
+                        If (_currentRow.Curve.PredV > _predictedCutoff) Then
                             IsRowUsed = IsRowUsed + 1
                             With plgrafArray(IsRowUsed)
                                 .Y = _currentRow.Curve.uResid
@@ -290,7 +290,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
             ' NumRows is shrunk to the points actually filled, so unused slots are ignored. No
             ' dialog is shown when no point was filled.
             SpInParms.NumRows = IsRowUsed
-            PlotRenderer3.ShowScatterPlotDialog(SpInParms, plgrafArray, _firstPage, _groupNames, _panelObjects(PanelType).V(0), _panel)
+            PlotRenderer3.ShowScatterPlotDialog(SpInParms, plgrafArray, _chartFileCount, _groupNames, _panelObjects(PanelType).V(0), _panel)
         End If
     End Sub
 End Class

@@ -248,8 +248,8 @@ Partial Friend NotInheritable Class RegressionReportWriter
 
             ' Each response reuses the single YPos slot in Mdl.Vars, VLab and Vt. Only that slot
             ' changes between iterations.
-            For _lastPage = 1 To .NumYVars
-                .YNum = _lastPage
+            For _yVarIndex = 1 To .NumYVars
+                .YNum = _yVarIndex
                 ' An error left in .S.ErrStr by the previous response stops the run. It is cleared
                 ' first so it is not reported twice.
                 If Len(.S.ErrStr) > 0 Then
@@ -326,7 +326,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
 
                 StyleMapper.AppendLine(_panel.RichTextBox_Notes, StringTable.ReadString(922292))
 
-                _firstPage = 0
+                _chartFileCount = 0
 
                 ' Tables and plots are written only when the model was built and the spec check
                 ' passed. Otherwise this response adds nothing to the report.
@@ -343,12 +343,12 @@ Partial Friend NotInheritable Class RegressionReportWriter
                         Dim YLab As String = StringTable.ReadString(922535) & .Mdl.VLab(.YPos)
                         Dim Ylab2 As String = StringTable.ReadString(566612) & .Mdl.VLab(.YPos)
 
-                        PlotRenderer2.ShowHistogram(StringTable.ReadString(5924), _panelObjects(84).V(0), CInt(_panelObjects(85).V(0)), _panelObjects(84).PlotSubType, _firstPage, _groupNames, .NumNoMissResid, .ArrayData.Resid, YLab, Ylab2, _panel, 0)
+                        PlotRenderer2.ShowHistogram(StringTable.ReadString(5924), _panelObjects(84).V(0), CInt(_panelObjects(85).V(0)), _panelObjects(84).PlotSubType, _chartFileCount, _groupNames, .NumNoMissResid, .ArrayData.Resid, YLab, Ylab2, _panel, 0)
                         ChartHelpers.PollForCancel()
                     End If
                     If _panelObjects(231).V(0) <> 0 Then
                         Dim XLAb As String = StringTable.ReadString(566612) & .Mdl.VLab(.YPos)
-                        PlotRenderer2.ShowProbPlot(_panelObjects(88), _panelObjects(89), _reportDay, _firstPage, _groupNames, .NumNoMissResid, .ArrayData.Resid, XLAb, _panel, 1, 0, 0)
+                        PlotRenderer2.ShowProbPlot(_panelObjects(88), _panelObjects(89), _reportDay, _chartFileCount, _groupNames, .NumNoMissResid, .ArrayData.Resid, XLAb, _panel, 1, 0, 0)
                     End If
 
                     StyleMapper.AppendLine(_panel.RichTextBox_Notes, StringTable.ReadString(1110890))
@@ -393,7 +393,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
                     UpdateTitleBlock()
 
                     ' A page break is inserted only between responses, never after the last one.
-                    If (_lastPage < .NumYVars) Then
+                    If (_yVarIndex < .NumYVars) Then
                         GlobalSettings.CurrentSheetFormat.ActiveFlag = -1
                         AutoReportModule.HandlePageBreak(_headerState)
                         GlobalSettings.CurrentSheetFormat.Anchored = 0

@@ -24,35 +24,35 @@ Partial Friend NotInheritable Class RegressionReportWriter
             If _headerWritten = 0 Then ModelBuilder2.ResetRulers(2, 0, _headerState, _rulers, _labels, _modelResult)
             _headerWritten += 1
             _rowValues2(1) = _modelResult.Mdl.XLab(_termNumber)
-            _plotHeight = _alphaIndex
+            _stepDf = _alphaIndex
             ' Error df for the first k = _alphaIndex terms. Example: N=23, NoInt=0 and k=2 give
             ' 20.
             _errorDfForTerm = _modelResult.N + _modelResult.Mdl.NoInt - _alphaIndex - 1
-            _labelOffset = _modelResult.NAX - _alphaIndex
-            _axisMax = _modelResult.DFe
+            _termsLeft = _modelResult.NAX - _alphaIndex
+            _residualDf = _modelResult.DFe
             ' -1.7E+308 stays in any statistic whose guard below fails.
-            _axisMin = -1.7E+308
+            _stepF = -1.7E+308
             _sqr2Probability = -1.7E+308
             _rSquareStatistic = -1.7E+308
             _rSquareProbability = -1.7E+308
 
-            If _plotHeight > 0 AndAlso _errorDfForTerm > 0 AndAlso (1 - _modelResult.Mat.SquaredR2(_termNumber)) > 0 Then
+            If _stepDf > 0 AndAlso _errorDfForTerm > 0 AndAlso (1 - _modelResult.Mat.SquaredR2(_termNumber)) > 0 Then
                 ' Example: Sqr2=0.4, k=2 and error df 20 give F = (0.4/2)/(0.6/20) = 6.67.
-                _axisMin = _modelResult.Mat.SquaredR2(_termNumber) / _plotHeight / ((1 - _modelResult.Mat.SquaredR2(_termNumber)) / _errorDfForTerm)
-                _sqr2Probability = 1 - DistributionFunctions.FDistributionCdf(_axisMin, _plotHeight, _errorDfForTerm)
+                _stepF = _modelResult.Mat.SquaredR2(_termNumber) / _stepDf / ((1 - _modelResult.Mat.SquaredR2(_termNumber)) / _errorDfForTerm)
+                _sqr2Probability = 1 - DistributionFunctions.FDistributionCdf(_stepF, _stepDf, _errorDfForTerm)
             End If
 
             'Find the p-value for the difference in R-square
-            If _labelOffset > 0 AndAlso _axisMax > 0 AndAlso (1 - _modelResult.RSquare) > 0 Then
+            If _termsLeft > 0 AndAlso _residualDf > 0 AndAlso (1 - _modelResult.RSquare) > 0 Then
                 ' Example: RSquare=0.6, Sqr2=0.4, NAX=4, k=2 and DFe=18 give F = (0.2/2)/(0.4/18)
-                ' = 4.5. For the last term _labelOffset is 0, so this test is skipped.
-                _rSquareStatistic = (_modelResult.RSquare - _modelResult.Mat.SquaredR2(_termNumber)) / _labelOffset / ((1 - _modelResult.RSquare) / _axisMax)
-                _rSquareProbability = 1 - DistributionFunctions.FDistributionCdf(_rSquareStatistic, _labelOffset, _axisMax)
+                ' = 4.5. For the last term _termsLeft is 0, so this test is skipped.
+                _rSquareStatistic = (_modelResult.RSquare - _modelResult.Mat.SquaredR2(_termNumber)) / _termsLeft / ((1 - _modelResult.RSquare) / _residualDf)
+                _rSquareProbability = 1 - DistributionFunctions.FDistributionCdf(_rSquareStatistic, _termsLeft, _residualDf)
             End If
 
             _rowValues2(2) = ListSamples.FormatNumberValue(_modelResult.Mat.SquaredR2(_termNumber), _modelResult.FmtCorr)
             _rowValues2(3) = ListSamples.FormatNumberValue(_modelResult.RSquare - _modelResult.Mat.SquaredR2(_termNumber), _modelResult.FmtCorr)
-            _rowValues2(4) = ListSamples.FormatNumberValue(_axisMin, _modelResult.FmtT)
+            _rowValues2(4) = ListSamples.FormatNumberValue(_stepF, _modelResult.FmtT)
             _rowValues2(5) = ListSamples.FormatNumberValue(_sqr2Probability, _modelResult.FmtPr)
             _rowValues2(6) = ListSamples.FormatNumberValue(_rSquareStatistic, _modelResult.FmtT)
             _rowValues2(7) = ListSamples.FormatNumberValue(_rSquareProbability, _modelResult.FmtPr)

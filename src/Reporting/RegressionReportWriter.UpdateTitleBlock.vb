@@ -154,10 +154,10 @@ Partial Friend NotInheritable Class RegressionReportWriter
 		If _panelObjects(230).V(0) <> 0 Then
 			AppendSummaryTable()
 		End If
-		' The section index is written only when _firstPage is positive.
-		If _firstPage > 0 Then
+		' The section index is written only when _chartFileCount is positive.
+		If _chartFileCount > 0 Then
 			_headerState.FirstSectionTitle = 1
-			AutoReportModule.SyncState(_firstPage, _labels(138), 138, 139, 21, _groupNames, _lineCount, _labels, _rulers, _sections, _headerState)
+			AutoReportModule.SyncState(_chartFileCount, _labels(138), 138, 139, 21, _groupNames, _lineCount, _labels, _rulers, _sections, _headerState)
 		End If
 	End Sub
 

@@ -11,7 +11,7 @@ Partial Friend NotInheritable Class RegressionReportWriter
     ''' String fields start as Nothing, and numeric fields start at zero, until they are assigned.
     ''' </summary>
     Private _panelTitle As String
-    Private _leftMargin As Double
+    Private _predictedCutoff As Double
     Private _previousValue As Double
     Private _pageCount As Integer
     Private _headerText As String
@@ -21,11 +21,11 @@ Partial Friend NotInheritable Class RegressionReportWriter
     Private _bottomMargin As Double
     Private _gutterWidth As Double
     Private _betaSignificance As String
-    Private _colorName As String
-    Private _lineSpacing As Double
-    Private _pageScale As Double
+    Private _equationText As String
+    Private _r2Change As Double
+    Private _previousR2 As Double
     Private _innerIndex As Integer
-    Private _cellWidth As Double
+    Private _decompositionTotal As Double
     Private _outerIndex As Integer
     Private _endIndex As Integer
     Private _sortOrder As Integer
@@ -47,11 +47,11 @@ Partial Friend NotInheritable Class RegressionReportWriter
     Private _rSquareProbability As Double
     Private _rSquareStatistic As Double
     Private _sqr2Probability As Double
-    Private _axisMin As Double
-    Private _axisMax As Double
-    Private _labelOffset As Double
+    Private _stepF As Double
+    Private _residualDf As Double
+    Private _termsLeft As Double
     Private _errorDfForTerm As Double
-    Private _plotHeight As Double
+    Private _stepDf As Double
     Private _headerWritten As Integer
     Private _columnIndex As Integer
     Private _matrixKind As Integer
@@ -81,8 +81,8 @@ Partial Friend NotInheritable Class RegressionReportWriter
     Private _titleText As String
     Private _subtitleText As String
     Private _captionText As String
-    Private _firstPage As Integer
-    Private _lastPage As Integer
+    Private _chartFileCount As Integer
+    Private _yVarIndex As Integer
     Private _currentPage As Integer
     Private _termNumber As Integer
     Private _mappedIndex As Integer
