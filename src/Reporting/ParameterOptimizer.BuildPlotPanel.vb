@@ -128,35 +128,35 @@ Partial Friend NotInheritable Class ParameterOptimizer
             _countA = 0
         End If
         ChartHelpers.PollForCancel() 'Check STOP key
-        _stallCount = 75 'Max Number of Independent Variables
+        _maxTerms = 75 'Max Number of Independent Variables
         solver = New GolombSolver()
         'L, N, U, Pstr, XVar, LabX, TransX, ParmsX, Err$
-        solver.ParseTermList(_stallCount, 1, 1, _termOrder, _labelMatrix, StringTable.ReadString(839065), _colorCode, _signMatrix, _errorMessage)
+        solver.ParseTermList(_maxTerms, 1, 1, _termOrder, _labelMatrix, StringTable.ReadString(839065), _firstTermCount, _signMatrix, _errorMessage)
         ' Each term list stops the run on its own error. The second parse overwrites
         ' _errorMessage, so the first must be checked here.
         If _errorMessage > "" Then GoTo ValidationError
         solver = New GolombSolver()
         'L, N, U, Pstr, XVar, LabX, TransX, ParmsX, Err$
-        solver.ParseTermList(_stallCount, 1, 1, _termOrder, _termLabels, StringTable.ReadString(839065), _rowOffset, _termCodes, _errorMessage)
+        solver.ParseTermList(_maxTerms, 1, 1, _termOrder, _termLabels, StringTable.ReadString(839065), _secondTermCount, _termCodes, _errorMessage)
         If _errorMessage > "" Then GoTo ValidationError
         ' The combined term count from both lists must not exceed the 75-term cap.
-        _paramLimit = _colorCode + _rowOffset
-        If _paramLimit > _stallCount Then
-            _errorMessage = StringTable.ReadString(954481) + CStr(_stallCount) 'Too many Independent Variables; Max = 
+        _totalTermCount = _firstTermCount + _secondTermCount
+        If _totalTermCount > _maxTerms Then
+            _errorMessage = StringTable.ReadString(954481) + CStr(_maxTerms) 'Too many Independent Variables; Max = 
             GoTo ValidationError
         End If
         ' Columns 1.._colorCode hold the first list's rows 1-4 unchanged, and their row 0 stays 0
-        ' after ReDim. The next _rowOffset columns hold the negated second list, with row 0 set to
+        ' after ReDim. The next _secondTermCount columns hold the negated second list, with row 0 set to
         ' -1. With 2 and 3 terms, columns 3-5 carry the -1 marker.
-        ReDim _termExponents(4, _paramLimit)
+        ReDim _termExponents(4, _totalTermCount)
         For _loopIndex = 1 To 4
-            For _columnCursor = 1 To _colorCode
+            For _columnCursor = 1 To _firstTermCount
                 _termExponents(_loopIndex, _columnCursor) = _signMatrix(_loopIndex, _columnCursor)
             Next _columnCursor
         Next _loopIndex
         For _loopIndex = 1 To 4
-            For _columnCursor = 1 To _rowOffset
-                _previousColumn = _columnCursor + _colorCode
+            For _columnCursor = 1 To _secondTermCount
+                _previousColumn = _columnCursor + _firstTermCount
                 _termExponents(_loopIndex, _previousColumn) = -_termCodes(_loopIndex, _columnCursor)
                 _termExponents(0, _previousColumn) = -1
             Next _columnCursor
@@ -165,7 +165,7 @@ Partial Friend NotInheritable Class ParameterOptimizer
         _termCodes = Nothing
         _signMatrix = Nothing
         ' One more parameter than the number of terms.
-        _plotParams.NumParms = _paramLimit + 1
+        _plotParams.NumParms = _totalTermCount + 1
         CountObservations() 'ExFrmFpts
         If Len(_errorMessage) > 0 Then GoTo ValidationError
         ChartHelpers.PollForCancel() 'Check STOP key

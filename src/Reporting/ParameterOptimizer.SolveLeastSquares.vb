@@ -45,7 +45,7 @@ Partial Friend NotInheritable Class ParameterOptimizer
             If _termOrder(4) > 0 Then _rowDelta(4) = _yPowers(_obsCursor)
             _rowDelta(5) = _obsMeasures(_obsCursor)
             If _rowRemoveFlags(_obsCursor) = 0 Then
-                For _loopIndex = 1 To _paramLimit
+                For _loopIndex = 1 To _totalTermCount
                     _termProducts(_loopIndex) = 1
                     For _termLoopIndex = 1 To 4
                         ' A negative exponent is applied by its magnitude. Exponent 1 skips the ^
@@ -121,9 +121,9 @@ Partial Friend NotInheritable Class ParameterOptimizer
 
         _reduceCount = FitRoutines.TriangularIndex(_plotParams.NumParms, _plotParams.NumParms)
 
-        ' There must be more used rows than _paramLimit, or the error is set and nothing is
+        ' There must be more used rows than _totalTermCount, or the error is set and nothing is
         ' solved.
-        If _obsUsed < _paramLimit + 1 Then
+        If _obsUsed < _totalTermCount + 1 Then
             _errorMessage = StringTable.ReadString(840445)
             Return
         End If
@@ -151,16 +151,16 @@ Partial Friend NotInheritable Class ParameterOptimizer
 
         ChartHelpers.PollForCancel()
 
-        For _loopIndex = _paramLimit To 1 Step -1
+        For _loopIndex = _totalTermCount To 1 Step -1
             _rowIndex = FitRoutines.TriangularIndex(_loopIndex, _loopIndex)
             _solutionVector(_loopIndex) = 0
             If _workVector(_rowIndex) <= _plotParams.Azero Then
                 _workVector(_rowIndex) = 0
             Else
                 _solutionVector(_loopIndex) = _workVector(FitRoutines.TriangularIndex(_plotParams.NumParms, _loopIndex)) / _workVector(_rowIndex)
-                If _loopIndex <> _paramLimit Then
+                If _loopIndex <> _totalTermCount Then
                     _secondaryIndex = _loopIndex + 1
-                    For _columnCursor = _secondaryIndex To _paramLimit
+                    For _columnCursor = _secondaryIndex To _totalTermCount
                         _solutionVector(_loopIndex) = _solutionVector(_loopIndex) - _solutionVector(_columnCursor) * _workVector(FitRoutines.TriangularIndex(_columnCursor, _loopIndex)) / _workVector(_rowIndex)
                     Next
                 End If
@@ -173,7 +173,7 @@ Partial Friend NotInheritable Class ParameterOptimizer
         ' y 10, one mean x 2 and b 3, that gives 4.
         _solutionVector(0) = _prevSolution(_plotParams.NumParms)
 
-        For _loopIndex = 1 To _paramLimit
+        For _loopIndex = 1 To _totalTermCount
             If Math.Abs(_solutionVector(_loopIndex)) < _plotParams.Azero Then _solutionVector(_loopIndex) = 0
             _solutionVector(0) = _solutionVector(0) - _prevSolution(_loopIndex) * _solutionVector(_loopIndex)
         Next
@@ -187,17 +187,17 @@ Partial Friend NotInheritable Class ParameterOptimizer
     End Sub
     Private Sub CountObservations()
 
-        _printPrecision = ProcDataHelpers.GetNonEmptyRowCount()
-        _rowCursor = ProcDataHelpers.FindLastFilledRow(_varIndex, _printPrecision)
+        _nonEmptyRowCount = ProcDataHelpers.GetNonEmptyRowCount()
+        _lastFilledRow = ProcDataHelpers.FindLastFilledRow(_varIndex, _nonEmptyRowCount)
 
         ' NumObs is the deepest last-filled row over the response column and every selected
         ' column.
         For _loopIndex = 1 To _maxObs
-            _sweepCount = ProcDataHelpers.FindLastFilledRow(_valueTypes(_loopIndex).VarNo, _printPrecision)
-            If _sweepCount > _rowCursor Then _rowCursor = _sweepCount
+            _variableLastRow = ProcDataHelpers.FindLastFilledRow(_valueTypes(_loopIndex).VarNo, _nonEmptyRowCount)
+            If _variableLastRow > _lastFilledRow Then _lastFilledRow = _variableLastRow
         Next
 
-        _plotParams.NumObs = _rowCursor
+        _plotParams.NumObs = _lastFilledRow
         If _plotParams.NumObs < 2 Then
             _errorMessage = StringTable.ReadString(954796)
             Return

@@ -26,7 +26,7 @@ Partial Friend NotInheritable Class ParameterOptimizer
     Dim _maxValues() As Double
     Dim _minValues() As Double
     Dim _printDecimals As Integer
-    Dim _rowCursor As Integer
+    Dim _lastFilledRow As Integer
     Dim _hasNegativeFlag As Integer
     Dim _termLabels(,) As String
     Dim _stepSize As Double
@@ -81,12 +81,12 @@ Partial Friend NotInheritable Class ParameterOptimizer
     Dim _shrinkFactor As Double
     Dim _lambdaMax As Double
     Dim _errorObsCount As Integer
-    Dim _sweepCount As Integer
+    Dim _variableLastRow As Integer
     Dim _logDenominator As Double
     Dim _logNumerator As Double
     Dim _oldSolution() As Double
     Dim _maxPasses As Integer
-    Dim _stallCount As Integer
+    Dim _maxTerms As Integer
     ''' <summary>
     ''' Six slots, indices 0 through 5, the same shape as _termPermutation.
     ''' </summary>
@@ -94,7 +94,7 @@ Partial Friend NotInheritable Class ParameterOptimizer
     Dim _regressionSS As Double
     Dim _paramIndexMap() As Integer
     Dim _lackOfFitSS As Double
-    Dim _printPrecision As Integer
+    Dim _nonEmptyRowCount As Integer
     Dim _matrixPrintSettings As MatrixPrintHelpers.MatPrintType
     Dim _obsUsed As Integer
     Dim _ridgeLambda As Double
@@ -105,15 +105,15 @@ Partial Friend NotInheritable Class ParameterOptimizer
     Dim _reduceCount As Integer
     Dim _termIndex As Integer
     Dim _positiveTermText As String
-    Dim _rowOffset As Integer
+    Dim _secondTermCount As Integer
     Dim _decimalScale As Integer
     Dim _outputColumn As Integer
     Dim _labelMatrix(,) As String
 
-    Dim _colorCode As Integer
+    Dim _firstTermCount As Integer
     Dim _usedObsCount As Integer
     Dim _maxObs As Integer
-    Dim _paramLimit As Integer
+    Dim _totalTermCount As Integer
     Dim _panelObjects() As Reporting2.PanelObjType
 
     Dim _dataColumnCount As Integer
