@@ -2,7 +2,7 @@ Namespace Reporting
     Partial Friend NotInheritable Class RegressionReport
 
         ''' <summary>
-        ''' Writes one table row per listed observation for the report kind in _axisCount; only
+        ''' Writes one table row per listed observation for the report kind in _reportKind; only
         ''' kinds 1 to 4 add rows in the loop below.
         ''' </summary>
         Private Sub BuildReport()
@@ -15,14 +15,14 @@ Namespace Reporting
             ' Size guard: when the row count (scaled by Rob.WCut for kind 5) exceeds
             ' GlobalSettings.DefaultRowHeight, the method returns before any header or layout is
             ' written.
-            If _axisCount = 5 Then
+            If _reportKind = 5 Then
                 If (_results.Nobs * _results.Rob.WCut) > GlobalSettings.DefaultRowHeight Then Exit Sub
             Else
                 If _results.Nobs > GlobalSettings.DefaultRowHeight Then Exit Sub
             End If
 
             HeaderCount = 0
-            Select Case _axisCount
+            Select Case _reportKind
                 Case 1
                     AutoReportModule.WriteSectionList(149, 95, _sectionCount, _sectionLists)
                 Case 2
@@ -54,7 +54,7 @@ Namespace Reporting
                 If (_cellCount Mod 100) = 0 Then
                     ChartHelpers.PollForCancel()
                     With _panel
-                        StyleMapper.AppendLine(.RichTextBox_Notes, StringTable.ReadString(1266037) & _axisCount & StringTable.ReadString(1266084) & _cellCount & StringTable.ReadString(278327) & _results.Nobs)
+                        StyleMapper.AppendLine(.RichTextBox_Notes, StringTable.ReadString(1266037) & _reportKind & StringTable.ReadString(1266084) & _cellCount & StringTable.ReadString(278327) & _results.Nobs)
                     End With
                 End If
                 ' The row number from RowUsed can be negative; it is printed through Math.Abs.
@@ -64,7 +64,7 @@ Namespace Reporting
                 ' A fresh array per row keeps earlier values from carrying over, since kind 3
                 ' fills slots 5 and 6 only under conditions and leaves them empty otherwise.
                 ReDim _rowValues(7)
-                Select Case _axisCount
+                Select Case _reportKind
                     Case 1
                         ' With AllRows 0, only rows whose Actual equals the -1.7E+308 marker are
                         ' listed. J counts only the rows that pass this filter, so the cap applies

@@ -10,8 +10,8 @@ Partial Friend NotInheritable Class RegressionReport
         _results.P = _results.NAX + 1.0 - _results.Mdl.NoInt   ' Number of parameters (excluding intercept counted as one parameter)
         _results.NP = _results.N - _results.P  ' Degrees of freedom corrected total
         _results.NP1 = _results.N - _results.P - 1   ' Degrees of freedom residual
-        _meanValue = 0
-        _chartWidth = 0
+        _sumSquaredResiduals = 0
+        _sumSquaredDiffs = 0
 
         If _results.N > 0 Then
             ' With P = 4 and N = 40 this gives 0.2, _minValue 0.3 and _pressure about 0.632.
@@ -32,7 +32,7 @@ Partial Friend NotInheritable Class RegressionReport
         _results.SumAbsResid = 0
         ' The sentinel marks that no earlier residual exists, so the first qualifying row adds
         ' nothing to the DW numerator.
-        _intercept = -1.7E+308
+        _previousResidual = -1.7E+308
 
         If (_panelObjects(230).V(0) > 0) Then
             _results.DfBetasFlag = 1
@@ -134,16 +134,16 @@ Partial Friend NotInheritable Class RegressionReport
                     _density = _currentRow.ObservationData.PRESS
                     _results.PressAbs = _results.PressAbs + Math.Abs(_currentRow.ObservationData.PRESS)
                     _results.Press = _results.Press + _currentRow.ObservationData.PRESS ^ 2
-                    _meanValue = _meanValue + _currentRow.ObservationData.CDX ^ 2
+                    _sumSquaredResiduals = _sumSquaredResiduals + _currentRow.ObservationData.CDX ^ 2
 
-                    If (_intercept <> -1.7E+308) Then
+                    If (_previousResidual <> -1.7E+308) Then
                         ' Successive differences skip rows dropped by the leverage filter. For
                         ' residuals 1, -1, 2 the numerator is 4 + 9 = 13, the denominator 1 + 1 +
                         ' 4 = 6, and DW is about 2.17.
-                        _chartWidth = _chartWidth + (_currentRow.ObservationData.CDX - _intercept) ^ 2
+                        _sumSquaredDiffs = _sumSquaredDiffs + (_currentRow.ObservationData.CDX - _previousResidual) ^ 2
                     End If
 
-                    _intercept = _currentRow.ObservationData.CDX
+                    _previousResidual = _currentRow.ObservationData.CDX
                 End If
 
                 If _currentRow.ObservationData.CDX <> -1.7E+308 Then
@@ -222,18 +222,18 @@ Partial Friend NotInheritable Class RegressionReport
                                 If _convergenceSteps > 0 Then
                                     ' Subtracting NoInt makes the first stored column 0 whether or
                                     ' not NoInt is set.
-                                    For _gridSize = _results.Mdl.NoInt To _results.NAX
-                                        _modelIndex = _results.Indices(_gridSize)
-                                        ProcDataHelpers.StoreDouble(_currentRow.ObservationData.DfBetas(_modelIndex), _convergenceSteps, _currentIndex, _gridSize - _results.Mdl.NoInt)
+                                    For _xIndex = _results.Mdl.NoInt To _results.NAX
+                                        _modelIndex = _results.Indices(_xIndex)
+                                        ProcDataHelpers.StoreDouble(_currentRow.ObservationData.DfBetas(_modelIndex), _convergenceSteps, _currentIndex, _xIndex - _results.Mdl.NoInt)
                                     Next
                                 End If
 
                                 'This code puts the original data into the diagnostic spreadsheet
 
                             Case 19
-                                For _gridSize = 1 To _results.NAX
-                                    _modelIndex = _results.Indices(_gridSize)
-                                    ProcDataHelpers.StoreDouble(_currentRow.Observations.Xd(_modelIndex), _convergenceSteps, _currentIndex, _gridSize - 1)
+                                For _xIndex = 1 To _results.NAX
+                                    _modelIndex = _results.Indices(_xIndex)
+                                    ProcDataHelpers.StoreDouble(_currentRow.Observations.Xd(_modelIndex), _convergenceSteps, _currentIndex, _xIndex - 1)
                                 Next
                         End Select
                     End If
@@ -316,8 +316,8 @@ Partial Friend NotInheritable Class RegressionReport
         End If
 
         'Compute Durbin-Watson
-        If Math.Abs(_meanValue) > GlobalSettings.ChartScale Then
-            _results.DW.DW = _chartWidth / _meanValue
+        If Math.Abs(_sumSquaredResiduals) > GlobalSettings.ChartScale Then
+            _results.DW.DW = _sumSquaredDiffs / _sumSquaredResiduals
         Else
             _results.DW.DW = -1.7E+308
         End If

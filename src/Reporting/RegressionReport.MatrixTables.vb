@@ -108,12 +108,12 @@ Partial Friend NotInheritable Class RegressionReport
         ' Mode 1 works on the correlation eigen system over NAX variables. Any other value uses
         ' the AxxEv system over NAX1 variables.
         If _analysisMode = 1 Then
-            _columnWidth = _results.NAX
+            _matrixSize = _results.NAX
             _matPrinter.SectionTitle = StringTable.ReadString(887709)
             AutoReportModule.WriteSectionList(158, 79, _sectionCount, _sectionLists)
         Else
             _matPrinter.SectionTitle = StringTable.ReadString(889392)
-            _columnWidth = _results.NAX1
+            _matrixSize = _results.NAX1
             AutoReportModule.WriteSectionList(159, 157, _sectionCount, _sectionLists)
         End If
         _matPrinter.Page = _header.Ptt
@@ -121,8 +121,8 @@ Partial Friend NotInheritable Class RegressionReport
         _matPrinter.FixedColumn = 1
         _matPrinter.FixedColumnLabel2 = StringTable.ReadString(830955)
         _matPrinter.FixedColumnFormat = _results.Fmt(3)
-        _matPrinter.NumRows = _columnWidth
-        _matPrinter.NumColumns = _columnWidth
+        _matPrinter.NumRows = _matrixSize
+        _matPrinter.NumColumns = _matrixSize
         _matPrinter.MaxRows = GlobalSettings.CurrentSheetFormat.MaxRowCount
         _matPrinter.MaxColumns = 3
         _matPrinter.ColFormat(1) = _results.Fmt(4)
@@ -138,17 +138,17 @@ Partial Friend NotInheritable Class RegressionReport
         _matPrinter.LabelRuler = R
         _matPrinter.DataRuler = R
         _matPrinter.CornerText2 = StringTable.ReadString(834490)
-        ReDim _captions(_columnWidth)
-        ReDim _columnLabels(_columnWidth)
-        ReDim _footerLines(_columnWidth)
+        ReDim _captions(_matrixSize)
+        ReDim _columnLabels(_matrixSize)
+        ReDim _footerLines(_matrixSize)
 
         ' Column 1 holds the eigenvalue and variable k goes in column k + FixedColumn. So
-        ' FixedColumn must be 1 before the loop, and the array needs _columnWidth + 1 columns.
-        ReDim _jacobian(_columnWidth, _columnWidth + 1)
+        ' FixedColumn must be 1 before the loop, and the array needs _matrixSize + 1 columns.
+        ReDim _jacobian(_matrixSize, _matrixSize + 1)
 
-        For _rank = 1 To _columnWidth
+        For _rank = 1 To _matrixSize
             _groupId = _results.Indices(_rank)
-            ' This only matches when _columnWidth is NAX1, so outside mode 1. That last row gets
+            ' This only matches when _matrixSize is NAX1, so outside mode 1. That last row gets
             ' the fixed label and keeps an empty column label.
             If _rank = _results.NAX1 Then
                 _footerLines(_rank) = StringTable.ReadString(341265)
@@ -167,7 +167,7 @@ Partial Friend NotInheritable Class RegressionReport
             ' loading on each eigenvector divided by that eigenvalue. The loop below turns each
             ' term into a percentage of this sum.
             _maxRange = 0
-            For _columnIndex = 1 To _columnWidth
+            For _columnIndex = 1 To _matrixSize
                 If _analysisMode = 1 Then
                     If _results.Mat.CorrEv(_rank) > 0 Then
                         _maxRange = _maxRange + Math.Pow(_results.Mat.CorrEvC(_rank, _columnIndex), 2) / _results.Mat.CorrEv(_columnIndex)
@@ -178,7 +178,7 @@ Partial Friend NotInheritable Class RegressionReport
                     End If
                 End If
             Next _columnIndex
-            For _columnIndex = 1 To _columnWidth
+            For _columnIndex = 1 To _matrixSize
                 If _maxRange > 0 Then
                     If _analysisMode = 1 Then
                         If _results.Mat.CorrEv(_columnIndex) > 0 Then

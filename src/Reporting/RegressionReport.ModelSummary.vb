@@ -88,7 +88,7 @@ Partial Friend NotInheritable Class RegressionReport
         ' Mode 1 lists NAX correlation eigenvalues. Other modes list NAX + 1 AxxEv eigenvalues.
         If (_analysisMode = 1) Then
 
-            _columnWidth = _results.NAX
+            _matrixSize = _results.NAX
             _matPrinter.SectionTitle = "J887636"
 
             Call AutoReportModule.WriteSectionList(86, 73, _sectionCount, _sectionLists)
@@ -96,10 +96,10 @@ Partial Friend NotInheritable Class RegressionReport
 
             _matPrinter.SectionTitle = _sectionTitles(160)
             Call AutoReportModule.WriteSectionList(87, 160, _sectionCount, _sectionLists)
-            _columnWidth = _results.NAX + 1
+            _matrixSize = _results.NAX + 1
         End If
 
-        _matPrinter.NumRows = _columnWidth
+        _matPrinter.NumRows = _matrixSize
         _matPrinter.Dbl = _sampleCount
         _matPrinter.NumColumns = 4
 
@@ -127,13 +127,13 @@ Partial Friend NotInheritable Class RegressionReport
         _columnLabels(2) = "J830375"
         _columnLabels(3) = "J830375"
         _columnLabels(4) = "J132686"
-        ReDim _captions(_columnWidth)
+        ReDim _captions(_matrixSize)
         ' Rows and columns are used from index 1. Index 0 is left unused.
-        ReDim _jacobian(_columnWidth, 4)
+        ReDim _jacobian(_matrixSize, 4)
         ' The sum of all eigenvalues, used as the denominator for the percentages.
         _midpoint = 0.0#
 
-        For _currentIndex = 1 To _columnWidth
+        For _currentIndex = 1 To _matrixSize
             If (_analysisMode = 1) Then
                 _midpoint = _midpoint + _results.Mat.CorrEv(_currentIndex)
             Else
@@ -145,7 +145,7 @@ Partial Friend NotInheritable Class RegressionReport
         ' Starts at 1 because row 1 always has a ratio of 1 when its eigenvalue is positive.
         _maxRatio = 1.0#
 
-        For _currentIndex = 1 To _columnWidth
+        For _currentIndex = 1 To _matrixSize
             _captions(_currentIndex) = Format$(_currentIndex, "")
 
             If (_analysisMode = 1) Then

@@ -152,15 +152,15 @@ Partial Friend NotInheritable Class RegressionReport
 
         If _results.Rob.Active <> 0 Then
             If _panelObjects(113).V(0) <> 0 Then
-                ' _axisCount picks which report BuildReport writes, so it is set before every
+                ' _reportKind picks which report BuildReport writes, so it is set before every
                 ' call.
-                _axisCount = 5
+                _reportKind = 5
                 BuildReport()
             End If
         End If
 
         If _panelObjects(221).V(0) <> 0 Then
-            _axisCount = 1
+            _reportKind = 1
             BuildReport()
         End If
         ' Bootstrap sections 1 and 2 are written even when the report before them was not
@@ -170,7 +170,7 @@ Partial Friend NotInheritable Class RegressionReport
         End If
 
         If _panelObjects(222).V(0) <> 0 Then
-            _axisCount = 2
+            _reportKind = 2
             BuildReport()
         End If
         If _results.BT.Active <> 0 Then
@@ -178,12 +178,12 @@ Partial Friend NotInheritable Class RegressionReport
         End If
 
         If _panelObjects(223).V(0) <> 0 Then
-            _axisCount = 3
+            _reportKind = 3
             BuildReport()
         End If
 
         If _panelObjects(224).V(0) <> 0 Then
-            _axisCount = 4
+            _reportKind = 4
             BuildReport()
         End If
 

@@ -88,15 +88,15 @@ Partial Friend NotInheritable Class RegressionReport
                          StringTable.ReadString(278327) & CStr(_results.Mdl.NumTerms))
 
                _dataTotal = 0
-               For _gridSize = 1 To _results.NAX
+               For _xIndex = 1 To _results.NAX
                     ' Indices lists the model's NAX columns. Adding 1 - NoInt skips the first df
                     ' entry when the intercept is in the model, so the right term is looked up.
-                    _modelIndex = _results.Indices(_gridSize) + (1 - _results.Mdl.NoInt)
+                    _modelIndex = _results.Indices(_xIndex) + (1 - _results.Mdl.NoInt)
                     If (_results.Mdl.df(_modelIndex).Term = _currentIndex) Then
                          _dataTotal = 1
                          Exit For
                     End If
-               Next _gridSize
+               Next _xIndex
 
                ' A term is listed only if at least one of the model's columns belongs to it. Terms
                ' with no columns get no row and are not counted in HeaderCount.

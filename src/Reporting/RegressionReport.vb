@@ -57,10 +57,10 @@ Partial Friend NotInheritable Class RegressionReport
 	Dim _pageNumber As Integer
 	Dim _lineCount As Integer
 
-	Dim _columnWidth As Integer
+	Dim _matrixSize As Integer
 
 	Dim _modelIndex As Integer
-	Dim _gridSize As Integer
+	Dim _xIndex As Integer
 	Dim _cellCount As Integer
 	Dim _iterationLimit As Integer
 	Dim _convergenceSteps As Integer
@@ -119,7 +119,7 @@ Partial Friend NotInheritable Class RegressionReport
    Private _rightBound As AnalysisModels.ObservationRow
 	Dim _regression As Constants.RegressionType
 	Dim _previousY As Double
-	Dim _intercept As Double
+	Dim _previousResidual As Double
 	Dim _residual As Double
 
 	Dim _headers() As String
@@ -129,15 +129,15 @@ Partial Friend NotInheritable Class RegressionReport
 
 	Dim _sectionTitles() As String
 
-	Dim _axisCount As Integer
+	Dim _reportKind As Integer
 	Dim _rulers() As Reporting2.RulerType
 	Dim _tickStep As Integer
    Dim _sortOrder() As Integer
-	Dim _meanValue As Double
+	Dim _sumSquaredResiduals As Double
 
 	Dim _sectionCount As Integer
 	Dim _sectionLists() As Reporting2.SectionListType
-	Dim _chartWidth As Double
+	Dim _sumSquaredDiffs As Double
 	Dim _scatterPlots() As LegendStructures.ScatterPlotType
 
 	Dim _exportFormat As String
