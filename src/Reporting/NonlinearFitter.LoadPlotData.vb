@@ -95,22 +95,22 @@ Namespace Reporting
             _maxIterations = CInt(SpecialFunctions.ToDouble2(_panelObjects(50).V(0)))
             _verboseMode = _panelObjects(56).V(0)
             _columnCount = _panelObjects(57).V(0)
-            _yAxisIndex = _panelObjects(58).V(0)
+            _showObservedTable = _panelObjects(58).V(0)
             ChartHelpers.PollForCancel()
             _fitState.FPT.Alpha = SpecialFunctions.ToDouble2(_panelObjects(54).V(0))
-            _reportWidth = _panelObjects(89).V(0)
-            _reportHeight = _panelObjects(90).V(0)
-            _rowCount = _panelObjects(59).V(0)
-            _tableRowCount = _panelObjects(60).V(0)
-            _labelPosition = _panelObjects(87).V(0)
-            _xAxisIndex = _panelObjects(88).V(0)
+            _showResidualProbPlot = _panelObjects(89).V(0)
+            _showTransformedResidualProbPlot = _panelObjects(90).V(0)
+            _showFitPlot = _panelObjects(59).V(0)
+            _showTransformedFitPlot = _panelObjects(60).V(0)
+            _showResidualPlot = _panelObjects(87).V(0)
+            _showTransformedResidualPlot = _panelObjects(88).V(0)
             _fitState.FPT.NumFpts = CInt(SpecialFunctions.ToDouble2(_panelObjects(55).V(0)))
             ' These three settings gate the plots drawn on the transformed scale: the transformed
             ' scatter, the transformed residual plot and the transformed probability plot.
             ' Choosing Y transform 6 switches all three off, whatever the panel says.
             If _fitState.FPT.YTransNo = 6 Then
-                _reportHeight = 0 :
-                _xAxisIndex = 0 : _tableRowCount = 0
+                _showTransformedResidualProbPlot = 0 :
+                _showTransformedResidualPlot = 0 : _showTransformedFitPlot = 0
             End If
             _dimensionOffset = 0
             _fitState.FPT.NumParms = 0
@@ -164,7 +164,7 @@ Namespace Reporting
             ' residual plots and group 3 the probability plots. IdWmf selects the group each plot
             ' is written into.
             _fitState.AllocateWmfNames(3)
-            If _rowCount <> 0 Then
+            If _showFitPlot <> 0 Then
                 i = 34
                 _fitState.FPT.FuncType = 1
                 _fitState.FPT.RoutineSet = 2
@@ -186,7 +186,7 @@ Namespace Reporting
                 CurveModels.ShowScatterPlotAgain(_fitState, _basisVector, _parameterVector, _panelObjects(i).V(0), _panelForm)
             End If
             ChartHelpers.PollForCancel()
-            If _tableRowCount <> 0 Then
+            If _showTransformedFitPlot <> 0 Then
                 _fitState.FPT.FuncType = 2
                 j = 68
                 _fitState.FPT.RoutineSet = 2
@@ -210,7 +210,7 @@ Namespace Reporting
                 CurveModels.ShowScatterPlotAgain(_fitState, _targetVector, _xVector, _panelObjects(j).V(0), _panelForm)
             End If
             ChartHelpers.PollForCancel()
-            If _labelPosition <> 0 Then
+            If _showResidualPlot <> 0 Then
                 k = 38
                 x.EditInteractive = _panelObjects(39).V(0)
                 ListSamples.LoadDefaultSizes(x.VariableLabels, 0)
@@ -271,7 +271,7 @@ Namespace Reporting
                 End With
             End If
             ChartHelpers.PollForCancel()
-            If _xAxisIndex <> 0 Then
+            If _showTransformedResidualPlot <> 0 Then
                 m = 72
                 ca.EditInteractive = _panelObjects(73).V(0)
                 ListSamples.LoadDefaultSizes(ca.VariableLabels, 0)
@@ -324,7 +324,7 @@ Namespace Reporting
                 End With
             End If
             ChartHelpers.PollForCancel()
-            If _reportWidth <> 0 Then
+            If _showResidualProbPlot <> 0 Then
                 _fitState.FPT.DataType = 1
                 _fitState.FPT.InSp.Offset = 60
                 _selectedColumn = _fitState.FPT.YVar
@@ -359,7 +359,7 @@ Namespace Reporting
                 _fitState.FPT.YVar = _selectedColumn
             End If
             ChartHelpers.PollForCancel()
-            If _reportHeight <> 0 Then
+            If _showTransformedResidualProbPlot <> 0 Then
                 _fitState.FPT.DataType = 2
                 _fitState.FPT.InSp.Offset = 60
                 ReDim sortIndex(0 To _fitState.FPT.NumObs)

@@ -221,11 +221,11 @@ Partial Friend NotInheritable Class NonlinearFitter
         ReDim _valueTypes(_termCount)
         _valueTypes(1).VarNo = _dfNumerator
         _valueTypes(2).VarNo = _selectedIndex
-        _printMode = ProcDataHelpers.GetNonEmptyRowCount()
+        _nonEmptyRowCount = ProcDataHelpers.GetNonEmptyRowCount()
         ' NumObs becomes the largest last-filled row among the selected column and both variables.
-        _seriesCount = ProcDataHelpers.FindLastFilledRow(_selectedIndex, _printMode)
+        _seriesCount = ProcDataHelpers.FindLastFilledRow(_selectedIndex, _nonEmptyRowCount)
         For _termIndex = 1 To _termCount
-            _dimensionLimit = ProcDataHelpers.FindLastFilledRow(_valueTypes(_termIndex).VarNo, _printMode)
+            _dimensionLimit = ProcDataHelpers.FindLastFilledRow(_valueTypes(_termIndex).VarNo, _nonEmptyRowCount)
             If _dimensionLimit > _seriesCount Then
                 _seriesCount = _dimensionLimit
             End If

@@ -12,7 +12,7 @@ Partial Friend NotInheritable Class NonlinearFitter
         Dim elst As Integer
 
         ' With no Y axis selected, no observation table is written.
-        If _yAxisIndex = 0 Then Return
+        If _showObservedTable = 0 Then Return
 
         tablen = 144
         elst = 15
@@ -24,10 +24,10 @@ Partial Friend NotInheritable Class NonlinearFitter
         ' The loop counter is a field. It keeps its final value, NumObs + 1, after the loop.
         For _dataRowCount = 1 To _fitState.FPT.NumObs
 
-            ' _tableIndex is never reset here, so the title and headings appear once, before the
+            ' _headerWritten is never reset here, so the title and headings appear once, before the
             ' first row, even across later calls.
-            If _tableIndex = 0 Then
-                _tableIndex = 1
+            If _headerWritten = 0 Then
+                _headerWritten = 1
                 AutoReportModule.SetReportTitleOnly(_reportLabels(15), 0, _heState)
                 ' The header shows the confidence level as a percentage, for example Alpha 0.05
                 ' gives 95.

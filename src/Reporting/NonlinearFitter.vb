@@ -83,7 +83,7 @@ Partial Friend NotInheritable Class NonlinearFitter
 	Private _regressionSumSquares As Double
 	Private _fitIndex As Integer
 	Private _residualSumSquares As Double
-	Private _printMode As Integer
+	Private _nonEmptyRowCount As Integer
 	Private _printType As MatrixPrintHelpers.MatPrintType
 	Private _activeCount As Integer
 	Private _marquardtLambda As Double
@@ -123,14 +123,14 @@ Partial Friend NotInheritable Class NonlinearFitter
 	Private _sectionCount As Integer
 	Private _sectionList() As Reporting2.SectionListType
 	Private _columnCount As Integer
-	Private _rowCount As Integer
-	Private _tableRowCount As Integer
+	Private _showFitPlot As Integer
+	Private _showTransformedFitPlot As Integer
 	Private _verboseMode As Integer
-	Private _reportWidth As Integer
-	Private _reportHeight As Integer
-	Private _labelPosition As Integer
-	Private _xAxisIndex As Integer
-	Private _yAxisIndex As Integer
+	Private _showResidualProbPlot As Integer
+	Private _showTransformedResidualProbPlot As Integer
+	Private _showResidualPlot As Integer
+	Private _showTransformedResidualPlot As Integer
+	Private _showObservedTable As Integer
 	Private _stepSize As Double
 	Private _scatterPlots() As LegendStructures.ScatterPlotType
 	Private _plotTitle As String
@@ -144,7 +144,7 @@ Partial Friend NotInheritable Class NonlinearFitter
 	Private _currentValue As Double
 	Private _directionVector() As Double
 	Private _deltaValue As Double
-	Private _tableIndex As Integer
+	Private _headerWritten As Integer
 	Private _totalSumSquares As Double
 	Private _statsType As Reporting2.AxisInfo
 	Private _confidenceHalfWidth As Double
