@@ -25,10 +25,10 @@ Partial Friend NotInheritable Class SummaryReport
     Dim _pageNumber As Integer
     Dim _rowStep As Integer
     Dim _columnStep As Integer
-    Dim _leftMargin As Integer
-    Dim _topMargin As Integer
-    Dim _rightMargin As Integer
-    Dim _bottomMargin As Integer
+    Dim _showResultTable As Integer
+    Dim _showChartRows As Integer
+    Dim _showSubsetReport As Integer
+    Dim _showLinePlot As Integer
     Dim _rulers(2) As Reporting2.RulerType
     Dim _rowFields() As Object
     Dim _titleSuffix As String
@@ -97,9 +97,9 @@ Partial Friend NotInheritable Class SummaryReport
         End Select
         _summaryStats.Layout = CInt(_panelObjects(5).V(0))
         _summaryStats.Arrangement = CInt(_panelObjects(6).V(0))
-        _leftMargin = CInt(_panelObjects(8).V(0))
-        _topMargin = CInt(_panelObjects(9).V(0))
-        _rightMargin = CInt(_panelObjects(10).V(0))
+        _showResultTable = CInt(_panelObjects(8).V(0))
+        _showChartRows = CInt(_panelObjects(9).V(0))
+        _showSubsetReport = CInt(_panelObjects(10).V(0))
         For i = 1 To 4
             _selectionFlags(i) = _panelObjects(40 + i).V(0)
 
@@ -142,7 +142,7 @@ Partial Friend NotInheritable Class SummaryReport
         _valueFormat = ListSamples.BuildPatternForLevel(_panelObjects(25).V(0), _decimalPlaces)
         _percentFormat = ListSamples.BuildPatternForLevel(_panelObjects(26).V(0), _decimalPlaces)
 
-        _bottomMargin = CInt(_panelObjects(30).V(0))
+        _showLinePlot = CInt(_panelObjects(30).V(0))
         _rowStep = 31
         _columnStep = 32
         _decimalPlaces = 2
@@ -164,13 +164,13 @@ Partial Friend NotInheritable Class SummaryReport
             End If
             ' These panel values act as switches, so any nonzero value turns the matching output
             ' part on.
-            If _leftMargin Then
+            If _showResultTable Then
                 BuildResultTable()
             End If
             ' The section count is cleared for each variable, so the ruler and section block below
             ' is written only when this variable added sections.
             _sectionIndex = 0
-            If _bottomMargin Then
+            If _showLinePlot Then
                 BuildLinePlot()
             End If
             If _errorMessage <> "" Then GoTo M_Err2
@@ -184,14 +184,14 @@ Partial Friend NotInheritable Class SummaryReport
                 AutoReportModule.ReadSectionList(0, _firstRow, _sectionList, _outputLabels)
                 AutoReportModule.WriteBlankLine(_errorState)
             End If
-            If _topMargin Then
+            If _showChartRows Then
                 BuildChartRows()
             End If
             ' One summary line is written for every tier from Primary to Last.
             For statTier = Analysis2.Tier.Primary To Analysis2.Tier.Last
                 WriteStatLine(statTier)
             Next
-            If _rightMargin Then
+            If _showSubsetReport Then
                 BuildSubsetReport()
                 If _summaryStats.Method = Analysis2.Method.Basic Then
                     BuildSimpleReport()
