@@ -261,23 +261,23 @@ Namespace Reporting
             LabelSize = CInt(PanelObjects(233).V(0))
             MarkerSize = CInt(PanelObjects(234).V(0))
 
-            TickCount = ProcDataHelpers.GetNonEmptyRowCount()
+            NonEmptyRowCount = ProcDataHelpers.GetNonEmptyRowCount()
             ' At least one non-empty row is required before any report is written.
-            If TickCount < 1 Then
+            If NonEmptyRowCount < 1 Then
                 ErrorMessage = Messages(27)
                 GoTo BadData
             Else
-                TotalPlotItems = TickCount
+                TotalPlotItems = NonEmptyRowCount
             End If
 
             ChartHelpers.PollForCancel()
             AutoReportModule.ResetDocumentState(PrintState)
             FillReferenceTable()
 
-            For TopMargin = 1 To BlockSize
+            For BlockFactorIndex = 1 To BlockSize
                 ' This overwrites the shared factor slot with the variable reported on this pass.
-                FactorsB(VariableCount) = FactorsA(TopMargin)
-                ValueItems(VariableCount) = FactorsA(TopMargin).Var
+                FactorsB(VariableCount) = FactorsA(BlockFactorIndex)
+                ValueItems(VariableCount) = FactorsA(BlockFactorIndex).Var
                 VariableNames(VariableCount) = ProcDataHelpers.GetVarDisplayName(FactorsB(VariableCount), OutputIndex, 0)
 
                 ChartHelpers.PollForCancel()
@@ -301,8 +301,8 @@ Namespace Reporting
                 ' These counters are reset for each variable. The plot and table builders raise
                 ' them, and the SyncState sections below are emitted only when they are above
                 ' zero.
-                RightMargin = 0
-                LeftMargin = 0
+                PlotCountE = 0
+                PlotCountD = 0
                 SpacingRows = 0
                 RowCountTotal = 0
                 ResultCount = 0
@@ -343,14 +343,14 @@ Namespace Reporting
                     End If
 
                     If LabelSize <> 0 Then
-                        BuildScatterPlot(0, 4, 124, 125, 210, LeftMargin, LabelsD)
+                        BuildScatterPlot(0, 4, 124, 125, 210, PlotCountD, LabelsD)
                     End If
 
                     If MarkerSize <> 0 Then
                         ' One scatter plot is drawn for each sample variable.
                         For LoopIndex = 1 To SampleTotal
                             ChartHelpers.PollForCancel()
-                            BuildScatterPlot(LoopIndex, 5, 24, 25, 210, RightMargin, LabelsE)
+                            BuildScatterPlot(LoopIndex, 5, 24, 25, 210, PlotCountE, LabelsE)
                         Next LoopIndex
                     End If
 
@@ -435,18 +435,18 @@ Namespace Reporting
                         AutoReportModule.SyncState(RowCountTotal, StringTable.ReadString(1159563), 138, 139, 3, LabelsB, PanelCode, Messages, Rulers, SectionList, PrintState)
                     End If
 
-                    If LeftMargin > 0 Then
+                    If PlotCountD > 0 Then
                         PrintState.FirstSectionTitle = 1
-                        AutoReportModule.SyncState(LeftMargin, StringTable.ReadString(1279296), 138, 139, 3, LabelsD, PanelCode, Messages, Rulers, SectionList, PrintState)
+                        AutoReportModule.SyncState(PlotCountD, StringTable.ReadString(1279296), 138, 139, 3, LabelsD, PanelCode, Messages, Rulers, SectionList, PrintState)
                     End If
 
-                    If RightMargin > 0 Then
+                    If PlotCountE > 0 Then
                         PrintState.FirstSectionTitle = 1
-                        AutoReportModule.SyncState(RightMargin, StringTable.ReadString(1289560), 138, 139, 3, LabelsE, PanelCode, Messages, Rulers, SectionList, PrintState)
+                        AutoReportModule.SyncState(PlotCountE, StringTable.ReadString(1289560), 138, 139, 3, LabelsE, PanelCode, Messages, Rulers, SectionList, PrintState)
                     End If
 
                     ' A page break is inserted between variables but not after the last one.
-                    If TopMargin < BlockSize Then
+                    If BlockFactorIndex < BlockSize Then
                         GlobalSettings.CurrentSheetFormat.ActiveFlag = -1
                         AutoReportModule.HandlePageBreak(PrintState)
                         GlobalSettings.CurrentSheetFormat.Anchored = 0
@@ -456,7 +456,7 @@ Namespace Reporting
                     ProcDataHelpers.WriteReportHeader(PanelForm, PrintState, "")
                     ChartHelpers.PollForCancel()
                 End If
-            Next TopMargin
+            Next BlockFactorIndex
 
             PanelForm.BuildProcSettingsReport(1, PrintState)
 

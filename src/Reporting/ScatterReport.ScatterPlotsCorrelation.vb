@@ -20,7 +20,7 @@ Partial Friend NotInheritable Class ScatterReport
         sp.ShowNoInt = PanelObjects(44).ShowNoInt
 
         'Set number of active rows
-        PageNumber = (PointCount + 1) * SampleTotal
+        PlotRowCount = (PointCount + 1) * SampleTotal
         sp.Overlay = 0      'No overlay for two variable Scatter
 
         'Assign Group Labels (GROUP NAME(G))
@@ -31,7 +31,7 @@ Partial Friend NotInheritable Class ScatterReport
         For i = 1 To SampleTotal
             sp.GroupName(i) = VariableNames(i)
         Next i
-        sp.NumRows = PageNumber
+        sp.NumRows = PlotRowCount
 
         sp.OutMsg = "Scatter Plot"
 
@@ -108,7 +108,7 @@ Partial Friend NotInheritable Class ScatterReport
         sp.ShowNoInt = PanelObjects(52).ShowNoInt
 
         'Set number of active rows
-        PageNumber = (PointCount + 1) * SampleTotal
+        PlotRowCount = (PointCount + 1) * SampleTotal
         sp.Overlay = 0      'No overlay for two variable Scatter
 
         'Assign Group Labels (GROUP NAME(G))
@@ -118,7 +118,7 @@ Partial Friend NotInheritable Class ScatterReport
         For i = 1 To SampleTotal
             sp.GroupName(i) = VariableNames(i)
         Next i
-        sp.NumRows = PageNumber
+        sp.NumRows = PlotRowCount
 
         sp.OutMsg = "Scatter Plot of Means"
 

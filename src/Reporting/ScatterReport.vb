@@ -92,7 +92,7 @@ Partial Friend NotInheritable Class ScatterReport
     Private LogBase As Double
     Private OutputCount As Integer
     Private NoteText As String
-    Private PageNumber As Integer
+    Private PlotRowCount As Integer
     Private UnitLabel As String
     Private FormatText As String
     ''' <summary>
@@ -121,11 +121,11 @@ Partial Friend NotInheritable Class ScatterReport
     Private ResultCount As Integer
     Private RowCountTotal As Integer
     Private SpacingRows As Integer
-    Private LeftMargin As Integer
-    Private RightMargin As Integer
-    Private TopMargin As Integer
+    Private PlotCountD As Integer
+    Private PlotCountE As Integer
+    Private BlockFactorIndex As Integer
     Private TotalPlotItems As Integer
-    Private TickCount As Integer
+    Private NonEmptyRowCount As Integer
     Private TickStep As Integer
     Private GridLines As Integer
     Private MarkerSize As Integer
