@@ -145,7 +145,7 @@ Partial Friend NotInheritable Class ParameterOptimizer
             _errorMessage = StringTable.ReadString(954481) + CStr(_maxTerms) 'Too many Independent Variables; Max = 
             GoTo ValidationError
         End If
-        ' Columns 1.._colorCode hold the first list's rows 1-4 unchanged, and their row 0 stays 0
+        ' Columns 1.._firstTermCount hold the first list's rows 1-4 unchanged, and their row 0 stays 0
         ' after ReDim. The next _secondTermCount columns hold the negated second list, with row 0 set to
         ' -1. With 2 and 3 terms, columns 3-5 carry the -1 marker.
         ReDim _termExponents(4, _totalTermCount)

@@ -29,11 +29,11 @@ Namespace Reporting
                 _stepDf = _loopIndex
                 ' The residual df for a model holding the first _loopIndex terms. The NoInt flag
                 ' adds one df back.
-                _residualDf = _model.N + _model.Mdl.NoInt - _loopIndex - 1
+                _withinDf = _model.N + _model.Mdl.NoInt - _loopIndex - 1
                 ' These are the terms still to be added. At the last step this is 0, so the
                 ' reduced-model test keeps its sentinel.
                 _termsLeft = _model.NAX - _loopIndex
-                _totalDf = _model.DFe
+                _residualDf = _model.DFe
                 ' Each statistic starts at this sentinel. It is kept whenever a guard below fails,
                 ' so a test that cannot be computed still fills its column.
                 _stepF = -1.7E+308
@@ -44,16 +44,16 @@ Namespace Reporting
                 ' The partial F uses this step's R-squared on _stepDf numerator df against the
                 ' residual df. For N=20, NoInt=0, step 2 and R-squared 0.5: 0.5/2 / (0.5/17) =
                 ' 8.5. A perfect fit (R-squared 1) or no residual df skips it.
-                If _stepDf > 0 AndAlso _residualDf > 0 AndAlso 1 - _model.Mat.SquaredR2(RowIndex) > 0 Then
-                    _stepF = _model.Mat.SquaredR2(RowIndex) / _stepDf / ((1 - _model.Mat.SquaredR2(RowIndex)) / _residualDf)
-                    _stepFProb = 1 - DistributionFunctions.FDistributionCdf(_stepF, _stepDf, _residualDf)
+                If _stepDf > 0 AndAlso _withinDf > 0 AndAlso 1 - _model.Mat.SquaredR2(RowIndex) > 0 Then
+                    _stepF = _model.Mat.SquaredR2(RowIndex) / _stepDf / ((1 - _model.Mat.SquaredR2(RowIndex)) / _withinDf)
+                    _stepFProb = 1 - DistributionFunctions.FDistributionCdf(_stepF, _stepDf, _withinDf)
                 End If
                 ' The F test for the terms after this step compares the full-model R-squared with
                 ' this step's. For R-squared 0.8, this step 0.5, 2 terms left and DFe 15: 0.3/2 /
                 ' (0.2/15) = 11.25.
-                If _termsLeft > 0 AndAlso _totalDf > 0 AndAlso (1 - _model.RSquare) > 0 Then
-                    _remainingF = (_model.RSquare - _model.Mat.SquaredR2(RowIndex)) / _termsLeft / ((1 - _model.RSquare) / _totalDf)
-                    _remainingFProb = 1 - DistributionFunctions.FDistributionCdf(_remainingF, _termsLeft, _totalDf)
+                If _termsLeft > 0 AndAlso _residualDf > 0 AndAlso (1 - _model.RSquare) > 0 Then
+                    _remainingF = (_model.RSquare - _model.Mat.SquaredR2(RowIndex)) / _termsLeft / ((1 - _model.RSquare) / _residualDf)
+                    _remainingFProb = 1 - DistributionFunctions.FDistributionCdf(_remainingF, _termsLeft, _residualDf)
                 End If
 
                 _rowValues(2) = ListSamples.FormatNumberValue(_model.Mat.SquaredR2(RowIndex), _model.Fmt(2))

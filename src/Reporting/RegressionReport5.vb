@@ -29,8 +29,8 @@ Partial Friend NotInheritable Class RegressionReport5
     ''' sequential table.
     ''' </summary>
     Dim ErrorDf As Double
+    Dim _withinDf As Double
     Dim _residualDf As Double
-    Dim _totalDf As Double
     ''' <summary>
     ''' Declared without bounds, so this stays Nothing until it is ReDim'd or assigned, and indexing
     ''' it before then throws a NullReferenceException. The same applies to every array field here.
