@@ -158,8 +158,8 @@ Partial Friend NotInheritable Class ProfileCalculator
     Private Sub WriteFooterLines()
 
         ' These two sums are stored in fields before the headings are written.
-        _lateralRowLimit = _countD + _countB
-        _totalLoadRows = _countF + _countA
+        _secondBlockTermCount = _countD + _countB
+        _firstBlockTermCount = _countF + _countA
 
         Call AutoReportModule.SetReportTitleOnly(StringTable.ReadString(837791), 0, _heSection)
         Call AutoReportModule.ApplyRulerJustifications(_rulerTable(8), _heSection)

@@ -3,8 +3,8 @@ Namespace Reporting
 Partial Friend NotInheritable Class ProfileCalculator
     ''' <summary>
     ''' Writes one report row per estimate with its label, the estimate, its standard error, their
-    ''' ratio and a two-sided normal probability. The first loop covers _totalLoadRows rows and the
-    ''' second covers _lateralRowLimit rows.
+    ''' ratio and a two-sided normal probability. The first loop covers _firstBlockTermCount rows and the
+    ''' second covers _secondBlockTermCount rows.
     ''' </summary>
     Private Sub WriteResultTable()
         ' -------------------------------------------------------------------------------
@@ -13,70 +13,70 @@ Partial Friend NotInheritable Class ProfileCalculator
         'Statistical Tests
         ' -------------------------------------------------------------------------------
         '80%
-        For _runningIndex = 1 To _totalLoadRows
+        For _runningIndex = 1 To _firstBlockTermCount
             If _runningIndex <= _countF Then
-                _axialIndex = _runningIndex
-                _axialPanelCount = 1
-                _axialNumerator = _heDensities(_runningIndex)
-                _axialDenominator = _diagonalSqrt(_runningIndex)
-                _axialLabel = StringTable.ReadString(933865) & _axialIndex & StringTable.ReadString(37224)
+                _firstBlockTermNumber = _runningIndex
+                _firstBlockLagStep = 1
+                _firstBlockEstimate = _heDensities(_runningIndex)
+                _firstBlockStandardError = _diagonalSqrt(_runningIndex)
+                _firstBlockTermLabel = StringTable.ReadString(933865) & _firstBlockTermNumber & StringTable.ReadString(37224)
             Else
                 ' Rows after the first _countF switch to _spacingB, starting again at 1. For
                 ' example, with _countF = 2, running row 3 reads _spacingB(1).
-                _axialIndex = _runningIndex - _countF
-                _axialPanelCount = _groupsPerRow
-                _axialNumerator = _spacingB(_axialIndex)
+                _firstBlockTermNumber = _runningIndex - _countF
+                _firstBlockLagStep = _groupsPerRow
+                _firstBlockEstimate = _spacingB(_firstBlockTermNumber)
                 ' _diagonalSqrt is indexed by the running row, not by the split index, so its
                 ' entries run on continuously across both parts.
-                _axialDenominator = _diagonalSqrt(_runningIndex)
-                _axialLabel = StringTable.ReadString(933872) & _axialIndex & StringTable.ReadString(37224)
+                _firstBlockStandardError = _diagonalSqrt(_runningIndex)
+                _firstBlockTermLabel = StringTable.ReadString(933872) & _firstBlockTermNumber & StringTable.ReadString(37224)
             End If
-            If _axialIndex > 0 Then
-                If _axialDenominator > 0 Then
-                    _axialRatio = _axialNumerator / _axialDenominator
+            If _firstBlockTermNumber > 0 Then
+                If _firstBlockStandardError > 0 Then
+                    _firstBlockZValue = _firstBlockEstimate / _firstBlockStandardError
                     ' This gives the two-sided p = 2(1 − Φ(|z|)). For example, z = 1.96 gives
                     ' about 0.05 and z = 0 gives 1.
-                    _momentCoefficient = 2 * (1 - DistributionFunctions.NormalCdf(Math.Abs(_axialRatio)))
+                    _firstBlockPValue = 2 * (1 - DistributionFunctions.NormalCdf(Math.Abs(_firstBlockZValue)))
                 Else
                     ' With a zero or negative standard error there is no division. Both the ratio
                     ' and p are reported as 0.
-                    _axialRatio = 0
-                    _momentCoefficient = 0
+                    _firstBlockZValue = 0
+                    _firstBlockPValue = 0
                 End If
             End If
-            AutoReportModule.AppendValues(_axialLabel, 0, _axialNumerator, _printWidth, _axialDenominator, _printWidth, _
-                ListSamples.FormatNumberValue(_axialRatio, StringTable.ReadString(935199)), _printWidth, _
-                ListSamples.FormatNumberValue(_momentCoefficient, StringTable.ReadString(917582)), _printWidth, _
+            AutoReportModule.AppendValues(_firstBlockTermLabel, 0, _firstBlockEstimate, _printWidth, _firstBlockStandardError, _printWidth, _
+                ListSamples.FormatNumberValue(_firstBlockZValue, StringTable.ReadString(935199)), _printWidth, _
+                ListSamples.FormatNumberValue(_firstBlockPValue, StringTable.ReadString(917582)), _printWidth, _
                 _heSection, "", 0)
         Next
         '90%
-        For _runningIndex = 1 To _lateralRowLimit
+        For _runningIndex = 1 To _secondBlockTermCount
             If _runningIndex <= _countD Then
-                _lateralIndex = _runningIndex
-                _lateralPanelCount = 1
-                _lateralNumerator = _spacingA(_runningIndex)
-                ' The standard errors for this block follow the first block's _totalLoadRows
-                ' entries. For example, with _totalLoadRows = 3, row 1 here reads
+                _secondBlockTermNumber = _runningIndex
+                _secondBlockLagStep = 1
+                _secondBlockEstimate = _spacingA(_runningIndex)
+                ' The standard errors for this block follow the first block's _firstBlockTermCount
+                ' entries. For example, with _firstBlockTermCount = 3, row 1 here reads
                 ' _diagonalSqrt(4).
-                _lateralDenominator = _diagonalSqrt(_runningIndex + _totalLoadRows)
-                _lateralLabel = StringTable.ReadString(933881) & _lateralIndex & StringTable.ReadString(37224)
+                _secondBlockStandardError = _diagonalSqrt(_runningIndex + _firstBlockTermCount)
+                _secondBlockTermLabel = StringTable.ReadString(933881) & _secondBlockTermNumber & StringTable.ReadString(37224)
             Else
-                _lateralIndex = _runningIndex - _countD
-                _lateralPanelCount = _groupsPerRow
-                _lateralNumerator = _spacingC(_lateralIndex)
-                _lateralDenominator = _diagonalSqrt(_runningIndex + _totalLoadRows)
-                _lateralLabel = StringTable.ReadString(933888) & _lateralIndex & StringTable.ReadString(37224)
+                _secondBlockTermNumber = _runningIndex - _countD
+                _secondBlockLagStep = _groupsPerRow
+                _secondBlockEstimate = _spacingC(_secondBlockTermNumber)
+                _secondBlockStandardError = _diagonalSqrt(_runningIndex + _firstBlockTermCount)
+                _secondBlockTermLabel = StringTable.ReadString(933888) & _secondBlockTermNumber & StringTable.ReadString(37224)
             End If
-            If _lateralDenominator > 0 Then
-                _lateralRatio = _lateralNumerator / _lateralDenominator
-                _lateralForceCoefficient = 2 * (1 - DistributionFunctions.NormalCdf(Math.Abs(_lateralRatio)))
+            If _secondBlockStandardError > 0 Then
+                _secondBlockZValue = _secondBlockEstimate / _secondBlockStandardError
+                _secondBlockPValue = 2 * (1 - DistributionFunctions.NormalCdf(Math.Abs(_secondBlockZValue)))
             Else
-                _lateralRatio = 0
-                _lateralForceCoefficient = 0
+                _secondBlockZValue = 0
+                _secondBlockPValue = 0
             End If
-            AutoReportModule.AppendValues(_lateralLabel, 0, _lateralNumerator, _printWidth, _lateralDenominator, _printWidth, _
-                ListSamples.FormatNumberValue(_lateralRatio, StringTable.ReadString(935199)), _printWidth, _
-                ListSamples.FormatNumberValue(_lateralForceCoefficient, StringTable.ReadString(917582)), _printWidth, _
+            AutoReportModule.AppendValues(_secondBlockTermLabel, 0, _secondBlockEstimate, _printWidth, _secondBlockStandardError, _printWidth, _
+                ListSamples.FormatNumberValue(_secondBlockZValue, StringTable.ReadString(935199)), _printWidth, _
+                ListSamples.FormatNumberValue(_secondBlockPValue, StringTable.ReadString(917582)), _printWidth, _
                 _heSection, "", 0)
         Next
         ' This is applied once, after both loops, so the layout covers every row appended above.

@@ -18,22 +18,22 @@ Partial Friend NotInheritable Class ProfileCalculator
     Private _pressureLow As Double
     Private _currentTabulatedValue As Double
     Private _frameIndex As Integer
-    Private _lateralForceCoefficient As Double
-    Private _lateralRatio As Double
-    Private _lateralLabel As String
-    Private _lateralDenominator As Double
-    Private _lateralNumerator As Double
-    Private _lateralPanelCount As Integer
-    Private _lateralIndex As Integer
-    Private _momentCoefficient As Double
-    Private _axialRatio As Double
-    Private _axialLabel As String
-    Private _axialDenominator As Double
-    Private _axialNumerator As Double
-    Private _axialPanelCount As Integer
-    Private _axialIndex As Integer
-    Private _totalLoadRows As Integer
-    Private _lateralRowLimit As Integer
+    Private _secondBlockPValue As Double
+    Private _secondBlockZValue As Double
+    Private _secondBlockTermLabel As String
+    Private _secondBlockStandardError As Double
+    Private _secondBlockEstimate As Double
+    Private _secondBlockLagStep As Integer
+    Private _secondBlockTermNumber As Integer
+    Private _firstBlockPValue As Double
+    Private _firstBlockZValue As Double
+    Private _firstBlockTermLabel As String
+    Private _firstBlockStandardError As Double
+    Private _firstBlockEstimate As Double
+    Private _firstBlockLagStep As Integer
+    Private _firstBlockTermNumber As Integer
+    Private _firstBlockTermCount As Integer
+    Private _secondBlockTermCount As Integer
     Private _bendingLabel As String
     Private _sectionLabel As String
     Private _percentReduction As Double
