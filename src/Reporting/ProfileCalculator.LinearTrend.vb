@@ -76,7 +76,7 @@ Namespace Reporting
 				' The series is stored from _bandOffset + 1 onward. Lags up to _blockSize then
 				' land in the zero prefix instead of below index 1.
 				_runningIndex = _rowIndex + _bandOffset
-				If _useAxialFlag = 1 Or _useLateralFlag = 1 Then
+				If _removeMeanFlag = 1 Or _removeTrendFlag = 1 Then
 					_expandedVector(_runningIndex) = _baseSeries(_rowIndex)
 				Else
 					_expandedVector(_runningIndex) = _seriesValues(_rowIndex)
@@ -120,13 +120,13 @@ Namespace Reporting
 
 			ChartHelpers.PollForCancel()
 
-			If _useLateralFlag = 1 Then
+			If _removeTrendFlag = 1 Then
 				For _runningIndex = 1 To _extendedCount
-					_displacementVector(_runningIndex) = _displacementVector(_runningIndex) + _baseLoad + _gradientLoad * _gridPositions(_runningIndex)
+					_displacementVector(_runningIndex) = _displacementVector(_runningIndex) + _trendIntercept + _trendSlope * _gridPositions(_runningIndex)
 				Next
-			ElseIf _useAxialFlag = 1 Then
+			ElseIf _removeMeanFlag = 1 Then
 				For _runningIndex = 1 To _extendedCount
-					_displacementVector(_runningIndex) = _displacementVector(_runningIndex) + _uniformLoad
+					_displacementVector(_runningIndex) = _displacementVector(_runningIndex) + _seriesMean
 				Next
 			End If
 
@@ -197,41 +197,41 @@ Namespace Reporting
 
 		Private Sub ComputeLinearTrend()
 
-			_windPressure = 0
-			_seismicCoefficient = 0
+			_indexMean = 0
+			_seriesSum = 0
 			For _currentIndex = 1 To _dataRowCount
 				_dampingRatio = _baseSeries(_currentIndex)
 				_sineFactor = _currentIndex
-				_windPressure += _sineFactor
-				_seismicCoefficient += _dampingRatio
+				_indexMean += _sineFactor
+				_seriesSum += _dampingRatio
 			Next
 
 			ChartHelpers.PollForCancel()
 
-			_uniformLoad = _seismicCoefficient / _dataRowCount
-			_windPressure /= _dataRowCount
+			_seriesMean = _seriesSum / _dataRowCount
+			_indexMean /= _dataRowCount
 
-			_cosineFactor = 0
-			_pitchCoefficient = 0
-			_targetStress = 0
+			_crossProductSum = 0
+			_indexSquaresSum = 0
+			_totalSumSquares = 0
 
 			For _currentIndex = 1 To _dataRowCount
-				_dampingRatio = _baseSeries(_currentIndex) - _uniformLoad
-				_sineFactor = _currentIndex - _windPressure
-				_cosineFactor += _sineFactor * _dampingRatio
-				_pitchCoefficient += _sineFactor * _sineFactor
-				_targetStress += _dampingRatio * _dampingRatio
+				_dampingRatio = _baseSeries(_currentIndex) - _seriesMean
+				_sineFactor = _currentIndex - _indexMean
+				_crossProductSum += _sineFactor * _dampingRatio
+				_indexSquaresSum += _sineFactor * _sineFactor
+				_totalSumSquares += _dampingRatio * _dampingRatio
 			Next
 
-			_gradientLoad = 0
+			_trendSlope = 0
 
 			' With a single row there is no spread in the index, and the slope stays 0.
-			If _pitchCoefficient > 0.000000001 Then
-				_gradientLoad = _cosineFactor / _pitchCoefficient
+			If _indexSquaresSum > 0.000000001 Then
+				_trendSlope = _crossProductSum / _indexSquaresSum
 			End If
 
 			' Example: y = 2, 4, 6 at indices 1, 2, 3 gives a slope of 2 and an intercept of 0.
-			_baseLoad = _uniformLoad - _gradientLoad * _windPressure
+			_trendIntercept = _seriesMean - _trendSlope * _indexMean
 
 		End Sub
 

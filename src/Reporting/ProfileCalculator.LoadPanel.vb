@@ -38,8 +38,8 @@ Partial Friend NotInheritable Class ProfileCalculator
         _countA = CInt(SpecialFunctions.ToDouble2(_panelObjects(8).V(0)))
         _countC = CInt(_panelObjects(9).V(0))
         _countB = CInt(SpecialFunctions.ToDouble2(_panelObjects(10).V(0)))
-        _useAxialFlag = CInt(_panelObjects(3).V(0))
-        _useLateralFlag = CInt(_panelObjects(4).V(0))
+        _removeMeanFlag = CInt(_panelObjects(3).V(0))
+        _removeTrendFlag = CInt(_panelObjects(4).V(0))
 
         ' With all three counts zero, the group settings are forced to zero and panel items 11 and
         ' 12 are never read.
@@ -79,10 +79,10 @@ Partial Friend NotInheritable Class ProfileCalculator
         _suffixText = _prefixText
 
         If _interpolationFlag = 1 Then _prefixText = StringTable.ReadString(933424) & _prefixText & StringTable.ReadString(37224)
-        ' The lateral flag wins over the axial flag; at most one of the two texts is appended.
-        If _useLateralFlag = 1 Then
+        ' The remove-trend flag wins over the remove-mean flag; at most one of the two texts is appended.
+        If _removeTrendFlag = 1 Then
             _prefixText &= StringTable.ReadString(933437)
-        ElseIf _useAxialFlag = 1 Then
+        ElseIf _removeMeanFlag = 1 Then
             _prefixText &= StringTable.ReadString(933450)
         End If
 

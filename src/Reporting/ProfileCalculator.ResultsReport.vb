@@ -61,9 +61,9 @@ Partial Friend NotInheritable Class ProfileCalculator
         ' 30.
         _allowableStress = _timeStep * (_dataRowCount - _countF - _countD - _countA - _countB)
         _percentReduction = 0
-        ' Stays 0 unless _targetStress is positive, which avoids dividing by zero. Example: 30
+        ' Stays 0 unless _totalSumSquares is positive, which avoids dividing by zero. Example: 30
         ' against a target of 40 gives 100 * (1 - 0.75) = 25.
-        If _targetStress > 0 Then _percentReduction = 100.0# * (1.0# - _allowableStress / _targetStress)
+        If _totalSumSquares > 0 Then _percentReduction = 100.0# * (1.0# - _allowableStress / _totalSumSquares)
 
         _sectionLabel = StringTable.ReadString(37525) & _countF & StringTable.ReadString(37484) & _countE & StringTable.ReadString(37484) & _countD & StringTable.ReadString(37224)
         Call ListSamples.RemoveAllOccurrences(_sectionLabel, StringTable.ReadString(50523))
@@ -75,15 +75,15 @@ Partial Friend NotInheritable Class ProfileCalculator
         End If
         Call AutoReportModule.AppendValues(_labelTable(48), 0, _prefixText, 0, _heSection, "", 0)
         Call AutoReportModule.AppendValues(_labelTable(44), 0, _labelTable(45) & _sectionLabel & StringTable.ReadString(934605) & _labelTable(46) & _bendingLabel, 0, _heSection, "", 0)
-        ' The lateral flag takes precedence. The axial line is written only when the lateral flag
+        ' The remove-trend flag takes precedence. The mean line is written only when the remove-trend flag
         ' is not 1.
-        If _useLateralFlag = 1 Then
-            ' Loads are narrowed to Single before being joined into text.
-            _sectionLabel = StringTable.ReadString(37525) & CSng(_baseLoad) & StringTable.ReadString(934614) & CSng(_gradientLoad) & _labelTable(43)
+        If _removeTrendFlag = 1 Then
+            ' The intercept and slope are narrowed to Single before being joined into text.
+            _sectionLabel = StringTable.ReadString(37525) & CSng(_trendIntercept) & StringTable.ReadString(934614) & CSng(_trendSlope) & _labelTable(43)
             Call ListSamples.RemoveAllOccurrences(_sectionLabel, StringTable.ReadString(50523))
             Call AutoReportModule.AppendValues(_labelTable(42), 0, _sectionLabel, 0, _heSection, "", 0)
-        ElseIf _useAxialFlag = 1 Then
-            Call AutoReportModule.AppendValues(_labelTable(6), 0, _uniformLoad, _printWidth, _heSection, "", 0)
+        ElseIf _removeMeanFlag = 1 Then
+            Call AutoReportModule.AppendValues(_labelTable(6), 0, _seriesMean, _printWidth, _heSection, "", 0)
         End If
 
         Call AutoReportModule.AppendRow(_heSection)

@@ -2,12 +2,12 @@ Namespace Reporting
 Partial Friend NotInheritable Class ProfileCalculator
     Private Sub ComputeResiduals()
         For _currentIndex = 1 To _sectionCountB
-            ' The lateral flag takes precedence. If neither flag is 1, the entries are left
+            ' The remove-trend flag takes precedence. If neither flag is 1, the entries are left
             ' unchanged.
-            If _useLateralFlag = 1 Then
-                _baseSeries(_currentIndex) = _seriesValues(_currentIndex) - (_baseLoad + _gradientLoad * _gridPositions(_currentIndex))
-            ElseIf _useAxialFlag = 1 Then
-                _baseSeries(_currentIndex) = _seriesValues(_currentIndex) - _uniformLoad
+            If _removeTrendFlag = 1 Then
+                _baseSeries(_currentIndex) = _seriesValues(_currentIndex) - (_trendIntercept + _trendSlope * _gridPositions(_currentIndex))
+            ElseIf _removeMeanFlag = 1 Then
+                _baseSeries(_currentIndex) = _seriesValues(_currentIndex) - _seriesMean
             End If
         Next
     End Sub

@@ -57,20 +57,20 @@ Partial Friend NotInheritable Class ProfileCalculator
     Private _labelCount As Integer
     Private _nodeCountB As Integer
     Private _nodeCountC As Integer
-    Private _targetStress As Double
-    Private _pitchCoefficient As Double
-    Private _cosineFactor As Double
+    Private _totalSumSquares As Double
+    Private _indexSquaresSum As Double
+    Private _crossProductSum As Double
     Private _sineFactor As Double
     Private _dampingRatio As Double
-    Private _seismicCoefficient As Double
-    Private _windPressure As Double
+    Private _seriesSum As Double
+    Private _indexMean As Double
     Private _solveCompleted As Integer
     Private _scaleFactor As Double
     Private _tolerance As Double
     Private _timeStep As Double
-    Private _uniformLoad As Double
-    Private _gradientLoad As Double
-    Private _baseLoad As Double
+    Private _seriesMean As Double
+    Private _trendSlope As Double
+    Private _trendIntercept As Double
     Private _rowOffset As Integer
     Private _extendedCount As Integer
     Private _convergedValue As Double
@@ -152,8 +152,8 @@ Partial Friend NotInheritable Class ProfileCalculator
     Private _groupSize As Integer
     Private _groupsPerRow As Integer
     Private _groupStep As Integer
-    Private _useLateralFlag As Integer
-    Private _useAxialFlag As Integer
+    Private _removeTrendFlag As Integer
+    Private _removeMeanFlag As Integer
     Private _countB As Integer
     Private _countC As Integer
     Private _countA As Integer
