@@ -293,10 +293,10 @@ Partial Friend NotInheritable Class ProfileCalculator
                 End If
             Next
 
-            AutoReportModule.AppendValues(_outputRow(1), 0, _outputRow(2), _printWidth,
+            AutoReportModule.AppendValues(_outputRow(1), 0, _outputRow(2), _decimalPlaces,
              _outputRow(3), 0,
-             _outputRow(4), _printWidth, _outputRow(5), 0, _outputRow(6), _printWidth,
-             _outputRow(7), 0, _outputRow(8), _printWidth, _heSection, "", 0)
+             _outputRow(4), _decimalPlaces, _outputRow(5), 0, _outputRow(6), _decimalPlaces,
+             _outputRow(7), 0, _outputRow(8), _decimalPlaces, _heSection, "", 0)
         Next
 
         AutoReportModule.AddFooterText(_labelTable(58) & StringTable.ReadString(50523) & ListSamples.FormatNumberValue(_tensionLimit, StringTable.ReadString(917582)), 0, _heSection, 0)

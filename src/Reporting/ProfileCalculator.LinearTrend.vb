@@ -34,7 +34,7 @@ Namespace Reporting
 						_outputRow(5) = _labelTable(65)
 					End If
 
-					AutoReportModule.AppendValues(_outputRow(1), 0, _outputRow(2), _printWidth, _outputRow(3), _printWidth, _outputRow(4), _printWidth, _outputRow(5), 0, _heSection, "", 0)
+					AutoReportModule.AppendValues(_outputRow(1), 0, _outputRow(2), _decimalPlaces, _outputRow(3), _decimalPlaces, _outputRow(4), _decimalPlaces, _outputRow(5), 0, _heSection, "", 0)
 				End If
 
 			Next
@@ -134,11 +134,11 @@ Namespace Reporting
 			ReDim _lowerVector(_extendedCount)
 			ReDim _sumSquares(seriesCount)
 
-			' Running variance at horizon k is _timeStep * (1 + w1² + ... + wk²). For example,
-			' _timeStep 2 and w1 0.5 give 2.5 before the square root.
-			_sumSquares(0) = _timeStep
+			' Running variance at horizon k is _residualVariance * (1 + w1² + ... + wk²). For example,
+			' _residualVariance 2 and w1 0.5 give 2.5 before the square root.
+			_sumSquares(0) = _residualVariance
 			For _runningIndex = 1 To seriesCount
-				_sumSquares(_runningIndex) = _sumSquares(_runningIndex - 1) + _timeStep * _widthVector(_runningIndex) * _widthVector(_runningIndex)
+				_sumSquares(_runningIndex) = _sumSquares(_runningIndex - 1) + _residualVariance * _widthVector(_runningIndex) * _widthVector(_runningIndex)
 			Next
 
 			ChartHelpers.PollForCancel()

@@ -97,15 +97,15 @@ Partial Friend NotInheritable Class ProfileCalculator
         _sampleCount = ProcDataHelpers.FindLastFilledRow(_tableIndex, _markedCount)
         ' Every filled row counts as valid at this point.
         _validCount = _sampleCount
-        _printWidth = CInt(_panelObjects(50).V(0))
+        _decimalPlaces = CInt(_panelObjects(50).V(0))
         ' Panel value 1 maps to 0 and every other value maps to 2; only the zero-offset format
         ' below reads the result.
-        If _printWidth = 1 Then _printWidth = 0 Else _printWidth = 2
+        If _decimalPlaces = 1 Then _decimalPlaces = 0 Else _decimalPlaces = 2
 
         _labelOffset = CInt(_panelObjects(78).V(0))
         Select Case _labelOffset
             Case 0
-                If _printWidth = 2 Then
+                If _decimalPlaces = 2 Then
                     _numberFormat = StringTable.ReadString(181898)
                 Else
                     _numberFormat = StringTable.ReadString(2885)

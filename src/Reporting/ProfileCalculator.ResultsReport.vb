@@ -31,7 +31,7 @@ Partial Friend NotInheritable Class ProfileCalculator
                 ' leading values, and rows 2 to _maxOrder + 1 hold the per-order values.
                 _reportRow(_innerIndex) = _weightMatrix(_innerIndex + 1, _currentIndex + 1)
             Next _innerIndex
-            Call AutoReportModule.AppendValues(_currentIndex, 0, _weightMatrix(1, _currentIndex + 1), _printWidth, _weightMatrix(0, _currentIndex + 1), _printWidth, _reportRow(1), _printWidth, _reportRow(2), _printWidth, _reportRow(3), _printWidth, _reportRow(4), _printWidth, _heSection, "", 0)
+            Call AutoReportModule.AppendValues(_currentIndex, 0, _weightMatrix(1, _currentIndex + 1), _decimalPlaces, _weightMatrix(0, _currentIndex + 1), _decimalPlaces, _reportRow(1), _decimalPlaces, _reportRow(2), _decimalPlaces, _reportRow(3), _decimalPlaces, _reportRow(4), _decimalPlaces, _heSection, "", 0)
 
         Next _currentIndex
         If Len(_convergenceMessage) > 0 Then
@@ -57,13 +57,13 @@ Partial Friend NotInheritable Class ProfileCalculator
     Private Sub WriteResultsReport()
 
         Call AutoReportModule.SetReportTitleOnly(_labelTable(5), 0, _heSection)
-        ' Example: _timeStep 2, _dataRowCount 20 and the four counts summing to 5 give 2 * 15 =
+        ' Example: _residualVariance 2, _dataRowCount 20 and the four counts summing to 5 give 2 * 15 =
         ' 30.
-        _allowableStress = _timeStep * (_dataRowCount - _countF - _countD - _countA - _countB)
-        _percentReduction = 0
+        _residualSumSquares = _residualVariance * (_dataRowCount - _countF - _countD - _countA - _countB)
+        _percentVarianceExplained = 0
         ' Stays 0 unless _totalSumSquares is positive, which avoids dividing by zero. Example: 30
         ' against a target of 40 gives 100 * (1 - 0.75) = 25.
-        If _totalSumSquares > 0 Then _percentReduction = 100.0# * (1.0# - _allowableStress / _totalSumSquares)
+        If _totalSumSquares > 0 Then _percentVarianceExplained = 100.0# * (1.0# - _residualSumSquares / _totalSumSquares)
 
         _sectionLabel = StringTable.ReadString(37525) & _countF & StringTable.ReadString(37484) & _countE & StringTable.ReadString(37484) & _countD & StringTable.ReadString(37224)
         Call ListSamples.RemoveAllOccurrences(_sectionLabel, StringTable.ReadString(50523))
@@ -83,11 +83,11 @@ Partial Friend NotInheritable Class ProfileCalculator
             Call ListSamples.RemoveAllOccurrences(_sectionLabel, StringTable.ReadString(50523))
             Call AutoReportModule.AppendValues(_labelTable(42), 0, _sectionLabel, 0, _heSection, "", 0)
         ElseIf _removeMeanFlag = 1 Then
-            Call AutoReportModule.AppendValues(_labelTable(6), 0, _seriesMean, _printWidth, _heSection, "", 0)
+            Call AutoReportModule.AppendValues(_labelTable(6), 0, _seriesMean, _decimalPlaces, _heSection, "", 0)
         End If
 
         Call AutoReportModule.AppendRow(_heSection)
-        Call AutoReportModule.AppendValues(StringTable.ReadString(848662), 0, _sectionCountB, _printWidth, _heSection, "", 0)
+        Call AutoReportModule.AppendValues(StringTable.ReadString(848662), 0, _sectionCountB, _decimalPlaces, _heSection, "", 0)
 
         Select Case _errorState
             Case 1
@@ -99,19 +99,19 @@ Partial Friend NotInheritable Class ProfileCalculator
             Case Else
                 Call AutoReportModule.AppendValues(StringTable.ReadString(620025), 0, StringTable.ReadString(935012), 0, _heSection, "", 0)
         End Select
-        Call AutoReportModule.AppendValues(StringTable.ReadString(835720), 0, _iterationCount, _printWidth, _heSection, "", 0)
+        Call AutoReportModule.AppendValues(StringTable.ReadString(835720), 0, _iterationCount, _decimalPlaces, _heSection, "", 0)
 
         Dim pv2, pv2p As String
         pv2 = StringTable.ReadString(848143)
-        pv2p = ListSamples.FormatNumberValue(_percentReduction, StringTable.ReadString(917582))
+        pv2p = ListSamples.FormatNumberValue(_percentVarianceExplained, StringTable.ReadString(917582))
 
-        Call AutoReportModule.AppendValues(pv2, 0, pv2p, _printWidth, _heSection, "", 0)
-        Call AutoReportModule.AppendValues(StringTable.ReadString(848687), 0, _allowableStress, _printWidth, _heSection, "", 0)
-        Call AutoReportModule.AppendValues(StringTable.ReadString(848734), 0, _timeStep, _printWidth, _heSection, "", 0)
+        Call AutoReportModule.AppendValues(pv2, 0, pv2p, _decimalPlaces, _heSection, "", 0)
+        Call AutoReportModule.AppendValues(StringTable.ReadString(848687), 0, _residualSumSquares, _decimalPlaces, _heSection, "", 0)
+        Call AutoReportModule.AppendValues(StringTable.ReadString(848734), 0, _residualVariance, _decimalPlaces, _heSection, "", 0)
 
-        ' Math.Sqrt returns NaN for a negative _timeStep, so this value is meaningful only when
-        ' _timeStep is not negative.
-        Call AutoReportModule.AppendValues(StringTable.ReadString(848769), 0, Math.Sqrt(_timeStep), _printWidth, _heSection, "", 0)
+        ' Math.Sqrt returns NaN for a negative _residualVariance, so this value is meaningful only when
+        ' _residualVariance is not negative.
+        Call AutoReportModule.AppendValues(StringTable.ReadString(848769), 0, Math.Sqrt(_residualVariance), _decimalPlaces, _heSection, "", 0)
         ' The note is added whenever the iteration count has reached the iteration limit.
         If _iterationCount >= _maxIterations Then
             Call AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(935041), 0, _heSection, 0)
@@ -129,7 +129,7 @@ Partial Friend NotInheritable Class ProfileCalculator
 
         _matPrint.Page = _heSection.Ptt
         _matPrint.SectionTitle = StringTable.ReadString(837931)
-        _matPrint.Dbl = _printWidth
+        _matPrint.Dbl = _decimalPlaces
         ' The six column formats match MaxColumns below.
         For _runningIndex = 1 To 6
             _matPrint.ColFormat(_runningIndex) = StringTable.ReadString(917563)

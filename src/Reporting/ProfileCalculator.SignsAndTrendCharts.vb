@@ -44,9 +44,9 @@ Partial Friend NotInheritable Class ProfileCalculator
                     _firstBlockPValue = 0
                 End If
             End If
-            AutoReportModule.AppendValues(_firstBlockTermLabel, 0, _firstBlockEstimate, _printWidth, _firstBlockStandardError, _printWidth, _
-                ListSamples.FormatNumberValue(_firstBlockZValue, StringTable.ReadString(935199)), _printWidth, _
-                ListSamples.FormatNumberValue(_firstBlockPValue, StringTable.ReadString(917582)), _printWidth, _
+            AutoReportModule.AppendValues(_firstBlockTermLabel, 0, _firstBlockEstimate, _decimalPlaces, _firstBlockStandardError, _decimalPlaces, _
+                ListSamples.FormatNumberValue(_firstBlockZValue, StringTable.ReadString(935199)), _decimalPlaces, _
+                ListSamples.FormatNumberValue(_firstBlockPValue, StringTable.ReadString(917582)), _decimalPlaces, _
                 _heSection, "", 0)
         Next
         '90%
@@ -74,9 +74,9 @@ Partial Friend NotInheritable Class ProfileCalculator
                 _secondBlockZValue = 0
                 _secondBlockPValue = 0
             End If
-            AutoReportModule.AppendValues(_secondBlockTermLabel, 0, _secondBlockEstimate, _printWidth, _secondBlockStandardError, _printWidth, _
-                ListSamples.FormatNumberValue(_secondBlockZValue, StringTable.ReadString(935199)), _printWidth, _
-                ListSamples.FormatNumberValue(_secondBlockPValue, StringTable.ReadString(917582)), _printWidth, _
+            AutoReportModule.AppendValues(_secondBlockTermLabel, 0, _secondBlockEstimate, _decimalPlaces, _secondBlockStandardError, _decimalPlaces, _
+                ListSamples.FormatNumberValue(_secondBlockZValue, StringTable.ReadString(935199)), _decimalPlaces, _
+                ListSamples.FormatNumberValue(_secondBlockPValue, StringTable.ReadString(917582)), _decimalPlaces, _
                 _heSection, "", 0)
         Next
         ' This is applied once, after both loops, so the layout covers every row appended above.

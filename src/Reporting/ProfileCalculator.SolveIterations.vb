@@ -173,7 +173,7 @@ L9399:
         Loop
         ' Residual scale is the deviance over the degrees of freedom, e.g. 88 rows and 4 effects
         ' give deviance / 84.
-        _timeStep = _convergedValue / (_dataRowCount - _countF - _countD - _countA - _countB)
+        _residualVariance = _convergedValue / (_dataRowCount - _countF - _countD - _countA - _countB)
         ' The parentheses pass _referenceValue by value, so the call cannot change the field.
         Call MatrixPrintHelpers.InvertWithDeterminant(_correlationMatrix, _nodeCount, _referenceLimit, (_referenceValue))
         'We have the variance-covariance matrix of effects
@@ -181,7 +181,7 @@ L9399:
         ReDim _diagonalSqrt(_nodeCount) 'Standard errors
         ' Standard errors must be taken before the diagonal is overwritten with 1 below.
         For _runningIndex = 1 To _nodeCount
-            _diagonalSqrt(_runningIndex) = Math.Sqrt(_timeStep * _correlationMatrix(_runningIndex, _runningIndex))
+            _diagonalSqrt(_runningIndex) = Math.Sqrt(_residualVariance * _correlationMatrix(_runningIndex, _runningIndex))
         Next
         For _runningIndex = 1 To _nodeCount
             ' Only the upper triangle is computed and then mirrored. A pair with either variance

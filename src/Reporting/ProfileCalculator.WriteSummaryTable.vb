@@ -121,13 +121,13 @@ Partial Friend NotInheritable Class ProfileCalculator
          _outputRow(_runningIndex) = ListSamples.FormatNumberValue(_savedUpperValue, _numberFormat)
          Select Case _runningIndex
             Case 4
-               AutoReportModule.AppendValues(_outputRow(1), 0, _outputRow(2), _printWidth, _outputRow(3), _printWidth, _outputRow(4), _printWidth, _heSection, "", 0)
+               AutoReportModule.AppendValues(_outputRow(1), 0, _outputRow(2), _decimalPlaces, _outputRow(3), _decimalPlaces, _outputRow(4), _decimalPlaces, _heSection, "", 0)
             Case 5
-               AutoReportModule.AppendValues(_outputRow(1), 0, _outputRow(2), 0, _outputRow(3), _printWidth, _outputRow(4), _printWidth, _outputRow(5), _printWidth, _heSection, "", 0)
+               AutoReportModule.AppendValues(_outputRow(1), 0, _outputRow(2), 0, _outputRow(3), _decimalPlaces, _outputRow(4), _decimalPlaces, _outputRow(5), _decimalPlaces, _heSection, "", 0)
             Case 6
-               AutoReportModule.AppendValues(_outputRow(1), 0, _outputRow(2), _printWidth, _outputRow(3), _printWidth, _outputRow(4), _printWidth, _outputRow(5), _printWidth, _outputRow(6), _printWidth, _heSection, "", 0)
+               AutoReportModule.AppendValues(_outputRow(1), 0, _outputRow(2), _decimalPlaces, _outputRow(3), _decimalPlaces, _outputRow(4), _decimalPlaces, _outputRow(5), _decimalPlaces, _outputRow(6), _decimalPlaces, _heSection, "", 0)
             Case 7
-               AutoReportModule.AppendValues(_outputRow(1), 0, _outputRow(2), 0, _outputRow(3), _printWidth, _outputRow(4), _printWidth, _outputRow(5), _printWidth, _outputRow(6), _printWidth, _outputRow(7), _printWidth, _heSection, "", 0)
+               AutoReportModule.AppendValues(_outputRow(1), 0, _outputRow(2), 0, _outputRow(3), _decimalPlaces, _outputRow(4), _decimalPlaces, _outputRow(5), _decimalPlaces, _outputRow(6), _decimalPlaces, _outputRow(7), _decimalPlaces, _heSection, "", 0)
          End Select
       Next
       AutoReportModule.ApplyKeepTogetherLayout(_heSection, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)

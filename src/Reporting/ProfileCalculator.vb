@@ -36,8 +36,8 @@ Partial Friend NotInheritable Class ProfileCalculator
     Private _secondBlockTermCount As Integer
     Private _bendingLabel As String
     Private _sectionLabel As String
-    Private _percentReduction As Double
-    Private _allowableStress As Double
+    Private _percentVarianceExplained As Double
+    Private _residualSumSquares As Double
     Private _sheetIndex As Integer
     Private _savedTemperature As Double
     Private _tableGroup As Integer
@@ -67,7 +67,7 @@ Partial Friend NotInheritable Class ProfileCalculator
     Private _solveCompleted As Integer
     Private _scaleFactor As Double
     Private _tolerance As Double
-    Private _timeStep As Double
+    Private _residualVariance As Double
     Private _seriesMean As Double
     Private _trendSlope As Double
     Private _trendIntercept As Double
@@ -120,7 +120,7 @@ Partial Friend NotInheritable Class ProfileCalculator
 #Region "Dimensions - THle"
 
     Private _labelOffset As Integer
-    Private _printWidth As Integer
+    Private _decimalPlaces As Integer
     Private _sampleCount As Integer
 
     Private _validCount As Integer
