@@ -148,7 +148,7 @@ Partial Friend NotInheritable Class ProfileCalculator
             Next
         End If
 
-        If _groupsPerRow > 1 Then
+        If _seasonalPeriod > 1 Then
             _columnStepCounter = _groupSize - 1
             _gridStepCounter = _baseCount
         Else

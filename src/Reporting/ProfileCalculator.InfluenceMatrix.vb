@@ -45,18 +45,18 @@ Namespace Reporting
                 ' the original parameter.
                 _deflectionVector(_runningIndex) = _deflectionVector(_runningIndex) / _momentVector(_runningIndex)
                 ' Each code packs group*1000 + index, so 2015 means group 2, index 15, and the
-                ' index must stay below 1000. Any group other than 1, 2 or 3 goes to _spacingC.
+                ' index must stay below 1000. Any group other than 1, 2 or 3 goes to _seasonalMaCoefficients.
                 _tableGroup = CInt(Int(_codeList(_runningIndex) / 1000))
                 _currentIndex = CInt(_codeList(_runningIndex) - _tableGroup * 1000)
                 Select Case _tableGroup
                     Case 1
-                        _heDensities(_currentIndex) = _heDensities(_currentIndex) + _deflectionVector(_runningIndex)
+                        _arCoefficients(_currentIndex) = _arCoefficients(_currentIndex) + _deflectionVector(_runningIndex)
                     Case 2
-                        _spacingB(_currentIndex) = _spacingB(_currentIndex) + _deflectionVector(_runningIndex)
+                        _seasonalArCoefficients(_currentIndex) = _seasonalArCoefficients(_currentIndex) + _deflectionVector(_runningIndex)
                     Case 3
-                        _spacingA(_currentIndex) = _spacingA(_currentIndex) + _deflectionVector(_runningIndex)
+                        _maCoefficients(_currentIndex) = _maCoefficients(_currentIndex) + _deflectionVector(_runningIndex)
                     Case Else
-                        _spacingC(_currentIndex) = _spacingC(_currentIndex) + _deflectionVector(_runningIndex)
+                        _seasonalMaCoefficients(_currentIndex) = _seasonalMaCoefficients(_currentIndex) + _deflectionVector(_runningIndex)
                 End Select
             Next
         End Sub
@@ -73,19 +73,19 @@ Namespace Reporting
                 _currentIndex = CInt(_codeList(_runningIndex) - _tableGroup * 1000)
                 Select Case _tableGroup
                     Case 1
-                        _savedTemperature = _heDensities(_currentIndex)
-                        _heDensities(_currentIndex) = _heDensities(_currentIndex) + _stepSize
+                        _savedTemperature = _arCoefficients(_currentIndex)
+                        _arCoefficients(_currentIndex) = _arCoefficients(_currentIndex) + _stepSize
                     Case 2
-                        _savedTemperature = _spacingB(_currentIndex)
-                        _spacingB(_currentIndex) = _spacingB(_currentIndex) + _stepSize
+                        _savedTemperature = _seasonalArCoefficients(_currentIndex)
+                        _seasonalArCoefficients(_currentIndex) = _seasonalArCoefficients(_currentIndex) + _stepSize
                     Case 3
-                        _savedTemperature = _spacingA(_currentIndex)
-                        _spacingA(_currentIndex) = _spacingA(_currentIndex) + _stepSize
+                        _savedTemperature = _maCoefficients(_currentIndex)
+                        _maCoefficients(_currentIndex) = _maCoefficients(_currentIndex) + _stepSize
                     Case Else
-                        _savedTemperature = _spacingC(_currentIndex)
-                        _spacingC(_currentIndex) = _spacingC(_currentIndex) + _stepSize
+                        _savedTemperature = _seasonalMaCoefficients(_currentIndex)
+                        _seasonalMaCoefficients(_currentIndex) = _seasonalMaCoefficients(_currentIndex) + _stepSize
                 End Select
-                RecursiveSmoother.SmoothAndMeasure(_priorVector, _expandedVector, _backwardVector, _heDensities, _spacingB, _spacingA, _spacingC, _groupsPerRow, _bandOffset, _vectorLength, _matrixSize, _blockSize, _countF, _countD, _countA, _countB, _convergedValue)
+                RecursiveSmoother.SmoothAndMeasure(_priorVector, _expandedVector, _backwardVector, _arCoefficients, _seasonalArCoefficients, _maCoefficients, _seasonalMaCoefficients, _seasonalPeriod, _bandOffset, _vectorLength, _matrixSize, _blockSize, _arOrder, _maOrder, _seasonalArOrder, _seasonalMaOrder, _convergedValue)
                 ChartHelpers.PollForCancel()
                 If _convergedValue = -100 Then
                     ShowLoadError()
@@ -95,13 +95,13 @@ Namespace Reporting
                 ' parameter only.
                 Select Case _tableGroup
                     Case 1
-                        _heDensities(_currentIndex) = _savedTemperature
+                        _arCoefficients(_currentIndex) = _savedTemperature
                     Case 2
-                        _spacingB(_currentIndex) = _savedTemperature
+                        _seasonalArCoefficients(_currentIndex) = _savedTemperature
                     Case 3
-                        _spacingA(_currentIndex) = _savedTemperature
+                        _maCoefficients(_currentIndex) = _savedTemperature
                     Case Else
-                        _spacingC(_currentIndex) = _savedTemperature
+                        _seasonalMaCoefficients(_currentIndex) = _savedTemperature
                 End Select
                 For _innerIndex = 1 To _matrixSize
                     _transformMatrix(_runningIndex, _innerIndex) = (_forwardVector(_innerIndex) - _priorVector(_innerIndex)) / _stepSize
@@ -137,13 +137,13 @@ Namespace Reporting
                 _currentIndex = CInt(_codeList(_runningIndex) - _tableGroup * 1000)
                 Select Case _tableGroup
                     Case 1
-                        _heDensities(_currentIndex) = _heDensities(_currentIndex) - _deflectionVector(_runningIndex)
+                        _arCoefficients(_currentIndex) = _arCoefficients(_currentIndex) - _deflectionVector(_runningIndex)
                     Case 2
-                        _spacingB(_currentIndex) = _spacingB(_currentIndex) - _deflectionVector(_runningIndex)
+                        _seasonalArCoefficients(_currentIndex) = _seasonalArCoefficients(_currentIndex) - _deflectionVector(_runningIndex)
                     Case 3
-                        _spacingA(_currentIndex) = _spacingA(_currentIndex) - _deflectionVector(_runningIndex)
+                        _maCoefficients(_currentIndex) = _maCoefficients(_currentIndex) - _deflectionVector(_runningIndex)
                     Case Else
-                        _spacingC(_currentIndex) = _spacingC(_currentIndex) - _deflectionVector(_runningIndex)
+                        _seasonalMaCoefficients(_currentIndex) = _seasonalMaCoefficients(_currentIndex) - _deflectionVector(_runningIndex)
                 End Select
             Next
         End Sub

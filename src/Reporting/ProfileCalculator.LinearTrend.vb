@@ -45,8 +45,8 @@ Namespace Reporting
 
 		Private Sub SolveStructure()
 
-			_rowTotal = _countF + _countA * _groupsPerRow + _countE + _countC * _groupsPerRow
-			_columnCount = _countD + _countB * _groupsPerRow + _countE + _countC * _groupsPerRow
+			_rowTotal = _arOrder + _seasonalArOrder * _seasonalPeriod + _differenceOrder + _seasonalDifferenceOrder * _seasonalPeriod
+			_columnCount = _maOrder + _seasonalMaOrder * _seasonalPeriod + _differenceOrder + _seasonalDifferenceOrder * _seasonalPeriod
 
 			ReDim _baseVector(_rowTotal)
 			ReDim _accumulatedVector(_columnCount)
@@ -55,7 +55,7 @@ Namespace Reporting
 			_dimension = seriesCount
 			ReDim _widthVector(_dimension)
 
-			RecursiveSmoother.RunArimaPipeline(_dimension, _countF, _countA, _countE, _countC, _groupsPerRow, _countD, _countB, _rowTotal, _columnCount, _heDensities, _spacingB, _spacingA, _spacingC, _widthVector, _baseVector, _accumulatedVector)
+			RecursiveSmoother.RunArimaPipeline(_dimension, _arOrder, _seasonalArOrder, _differenceOrder, _seasonalDifferenceOrder, _seasonalPeriod, _maOrder, _seasonalMaOrder, _rowTotal, _columnCount, _arCoefficients, _seasonalArCoefficients, _maCoefficients, _seasonalMaCoefficients, _widthVector, _baseVector, _accumulatedVector)
 
 			ComputeResiduals()
 
@@ -83,7 +83,7 @@ Namespace Reporting
 				End If
 			Next
 
-			RecursiveSmoother.SmoothAndMeasure(_forwardVector, _expandedVector, _backwardVector, _baseVector, _spacingB, _accumulatedVector, _spacingC, 1, _bandOffset, _vectorLength, _matrixSize, _blockSize, _rowTotal, _columnCount, 0, 0, _convergedValue)
+			RecursiveSmoother.SmoothAndMeasure(_forwardVector, _expandedVector, _backwardVector, _baseVector, _seasonalArCoefficients, _accumulatedVector, _seasonalMaCoefficients, 1, _bandOffset, _vectorLength, _matrixSize, _blockSize, _rowTotal, _columnCount, 0, 0, _convergedValue)
 
 			' -100 signals failure. Exiting here leaves _solveCompleted unset, so later steps can
 			' tell no results exist.

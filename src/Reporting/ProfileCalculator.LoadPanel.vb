@@ -31,25 +31,25 @@ Partial Friend NotInheritable Class ProfileCalculator
         _solveMode = CInt(_panelObjects(30).V(0))
 
         _interpolationFlag = CInt(_panelObjects(2).V(0))
-        _countF = CInt(SpecialFunctions.ToDouble2(_panelObjects(5).V(0)))
-        _countE = CInt(_panelObjects(6).V(0))
-        _countD = CInt(SpecialFunctions.ToDouble2(_panelObjects(7).V(0)))
+        _arOrder = CInt(SpecialFunctions.ToDouble2(_panelObjects(5).V(0)))
+        _differenceOrder = CInt(_panelObjects(6).V(0))
+        _maOrder = CInt(SpecialFunctions.ToDouble2(_panelObjects(7).V(0)))
 
-        _countA = CInt(SpecialFunctions.ToDouble2(_panelObjects(8).V(0)))
-        _countC = CInt(_panelObjects(9).V(0))
-        _countB = CInt(SpecialFunctions.ToDouble2(_panelObjects(10).V(0)))
+        _seasonalArOrder = CInt(SpecialFunctions.ToDouble2(_panelObjects(8).V(0)))
+        _seasonalDifferenceOrder = CInt(_panelObjects(9).V(0))
+        _seasonalMaOrder = CInt(SpecialFunctions.ToDouble2(_panelObjects(10).V(0)))
         _removeMeanFlag = CInt(_panelObjects(3).V(0))
         _removeTrendFlag = CInt(_panelObjects(4).V(0))
 
         ' With all three counts zero, the group settings are forced to zero and panel items 11 and
         ' 12 are never read.
-        If _countA + _countC + _countB = 0 Then
+        If _seasonalArOrder + _seasonalDifferenceOrder + _seasonalMaOrder = 0 Then
             _groupStep = 0
-            _groupsPerRow = 0
+            _seasonalPeriod = 0
             _groupSize = 0
         Else
             _groupStep = CInt(SpecialFunctions.ToDouble2(_panelObjects(11).V(0)))
-            _groupsPerRow = _groupStep
+            _seasonalPeriod = _groupStep
             _groupSize = CInt(SpecialFunctions.ToDouble2(_panelObjects(12).V(0)))
         End If
 

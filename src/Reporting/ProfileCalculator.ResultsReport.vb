@@ -59,19 +59,19 @@ Partial Friend NotInheritable Class ProfileCalculator
         Call AutoReportModule.SetReportTitleOnly(_labelTable(5), 0, _heSection)
         ' Example: _residualVariance 2, _dataRowCount 20 and the four counts summing to 5 give 2 * 15 =
         ' 30.
-        _residualSumSquares = _residualVariance * (_dataRowCount - _countF - _countD - _countA - _countB)
+        _residualSumSquares = _residualVariance * (_dataRowCount - _arOrder - _maOrder - _seasonalArOrder - _seasonalMaOrder)
         _percentVarianceExplained = 0
         ' Stays 0 unless _totalSumSquares is positive, which avoids dividing by zero. Example: 30
         ' against a target of 40 gives 100 * (1 - 0.75) = 25.
         If _totalSumSquares > 0 Then _percentVarianceExplained = 100.0# * (1.0# - _residualSumSquares / _totalSumSquares)
 
-        _sectionLabel = StringTable.ReadString(37525) & _countF & StringTable.ReadString(37484) & _countE & StringTable.ReadString(37484) & _countD & StringTable.ReadString(37224)
+        _sectionLabel = StringTable.ReadString(37525) & _arOrder & StringTable.ReadString(37484) & _differenceOrder & StringTable.ReadString(37484) & _maOrder & StringTable.ReadString(37224)
         Call ListSamples.RemoveAllOccurrences(_sectionLabel, StringTable.ReadString(50523))
         ' With no groups per row, a fixed label replaces the count breakdown.
-        If _groupsPerRow = 0 Then
+        If _seasonalPeriod = 0 Then
             _bendingLabel = StringTable.ReadString(934533)
         Else
-            _bendingLabel = StringTable.ReadString(37525) & _countA & StringTable.ReadString(37484) & _countC & StringTable.ReadString(37484) & _countB & StringTable.ReadString(934582) & _groupsPerRow
+            _bendingLabel = StringTable.ReadString(37525) & _seasonalArOrder & StringTable.ReadString(37484) & _seasonalDifferenceOrder & StringTable.ReadString(37484) & _seasonalMaOrder & StringTable.ReadString(934582) & _seasonalPeriod
         End If
         Call AutoReportModule.AppendValues(_labelTable(48), 0, _prefixText, 0, _heSection, "", 0)
         Call AutoReportModule.AppendValues(_labelTable(44), 0, _labelTable(45) & _sectionLabel & StringTable.ReadString(934605) & _labelTable(46) & _bendingLabel, 0, _heSection, "", 0)
@@ -158,8 +158,8 @@ Partial Friend NotInheritable Class ProfileCalculator
     Private Sub WriteFooterLines()
 
         ' These two sums are stored in fields before the headings are written.
-        _secondBlockTermCount = _countD + _countB
-        _firstBlockTermCount = _countF + _countA
+        _maTermCount = _maOrder + _seasonalMaOrder
+        _arTermCount = _arOrder + _seasonalArOrder
 
         Call AutoReportModule.SetReportTitleOnly(StringTable.ReadString(837791), 0, _heSection)
         Call AutoReportModule.ApplyRulerJustifications(_rulerTable(8), _heSection)

@@ -3,8 +3,8 @@ Namespace Reporting
 Partial Friend NotInheritable Class ProfileCalculator
     ''' <summary>
     ''' Writes one report row per estimate with its label, the estimate, its standard error, their
-    ''' ratio and a two-sided normal probability. The first loop covers _firstBlockTermCount rows and the
-    ''' second covers _secondBlockTermCount rows.
+    ''' ratio and a two-sided normal probability. The first loop covers _arTermCount rows and the
+    ''' second covers _maTermCount rows.
     ''' </summary>
     Private Sub WriteResultTable()
         ' -------------------------------------------------------------------------------
@@ -13,70 +13,70 @@ Partial Friend NotInheritable Class ProfileCalculator
         'Statistical Tests
         ' -------------------------------------------------------------------------------
         '80%
-        For _runningIndex = 1 To _firstBlockTermCount
-            If _runningIndex <= _countF Then
-                _firstBlockTermNumber = _runningIndex
-                _firstBlockLagStep = 1
-                _firstBlockEstimate = _heDensities(_runningIndex)
-                _firstBlockStandardError = _diagonalSqrt(_runningIndex)
-                _firstBlockTermLabel = StringTable.ReadString(933865) & _firstBlockTermNumber & StringTable.ReadString(37224)
+        For _runningIndex = 1 To _arTermCount
+            If _runningIndex <= _arOrder Then
+                _arTermNumber = _runningIndex
+                _arLagStep = 1
+                _arEstimate = _arCoefficients(_runningIndex)
+                _arStandardError = _diagonalSqrt(_runningIndex)
+                _arTermLabel = StringTable.ReadString(933865) & _arTermNumber & StringTable.ReadString(37224)
             Else
-                ' Rows after the first _countF switch to _spacingB, starting again at 1. For
-                ' example, with _countF = 2, running row 3 reads _spacingB(1).
-                _firstBlockTermNumber = _runningIndex - _countF
-                _firstBlockLagStep = _groupsPerRow
-                _firstBlockEstimate = _spacingB(_firstBlockTermNumber)
+                ' Rows after the first _arOrder switch to _seasonalArCoefficients, starting again at 1. For
+                ' example, with _arOrder = 2, running row 3 reads _seasonalArCoefficients(1).
+                _arTermNumber = _runningIndex - _arOrder
+                _arLagStep = _seasonalPeriod
+                _arEstimate = _seasonalArCoefficients(_arTermNumber)
                 ' _diagonalSqrt is indexed by the running row, not by the split index, so its
                 ' entries run on continuously across both parts.
-                _firstBlockStandardError = _diagonalSqrt(_runningIndex)
-                _firstBlockTermLabel = StringTable.ReadString(933872) & _firstBlockTermNumber & StringTable.ReadString(37224)
+                _arStandardError = _diagonalSqrt(_runningIndex)
+                _arTermLabel = StringTable.ReadString(933872) & _arTermNumber & StringTable.ReadString(37224)
             End If
-            If _firstBlockTermNumber > 0 Then
-                If _firstBlockStandardError > 0 Then
-                    _firstBlockZValue = _firstBlockEstimate / _firstBlockStandardError
+            If _arTermNumber > 0 Then
+                If _arStandardError > 0 Then
+                    _arZValue = _arEstimate / _arStandardError
                     ' This gives the two-sided p = 2(1 − Φ(|z|)). For example, z = 1.96 gives
                     ' about 0.05 and z = 0 gives 1.
-                    _firstBlockPValue = 2 * (1 - DistributionFunctions.NormalCdf(Math.Abs(_firstBlockZValue)))
+                    _arPValue = 2 * (1 - DistributionFunctions.NormalCdf(Math.Abs(_arZValue)))
                 Else
                     ' With a zero or negative standard error there is no division. Both the ratio
                     ' and p are reported as 0.
-                    _firstBlockZValue = 0
-                    _firstBlockPValue = 0
+                    _arZValue = 0
+                    _arPValue = 0
                 End If
             End If
-            AutoReportModule.AppendValues(_firstBlockTermLabel, 0, _firstBlockEstimate, _decimalPlaces, _firstBlockStandardError, _decimalPlaces, _
-                ListSamples.FormatNumberValue(_firstBlockZValue, StringTable.ReadString(935199)), _decimalPlaces, _
-                ListSamples.FormatNumberValue(_firstBlockPValue, StringTable.ReadString(917582)), _decimalPlaces, _
+            AutoReportModule.AppendValues(_arTermLabel, 0, _arEstimate, _decimalPlaces, _arStandardError, _decimalPlaces, _
+                ListSamples.FormatNumberValue(_arZValue, StringTable.ReadString(935199)), _decimalPlaces, _
+                ListSamples.FormatNumberValue(_arPValue, StringTable.ReadString(917582)), _decimalPlaces, _
                 _heSection, "", 0)
         Next
         '90%
-        For _runningIndex = 1 To _secondBlockTermCount
-            If _runningIndex <= _countD Then
-                _secondBlockTermNumber = _runningIndex
-                _secondBlockLagStep = 1
-                _secondBlockEstimate = _spacingA(_runningIndex)
-                ' The standard errors for this block follow the first block's _firstBlockTermCount
-                ' entries. For example, with _firstBlockTermCount = 3, row 1 here reads
+        For _runningIndex = 1 To _maTermCount
+            If _runningIndex <= _maOrder Then
+                _maTermNumber = _runningIndex
+                _maLagStep = 1
+                _maEstimate = _maCoefficients(_runningIndex)
+                ' The standard errors for this block follow the first block's _arTermCount
+                ' entries. For example, with _arTermCount = 3, row 1 here reads
                 ' _diagonalSqrt(4).
-                _secondBlockStandardError = _diagonalSqrt(_runningIndex + _firstBlockTermCount)
-                _secondBlockTermLabel = StringTable.ReadString(933881) & _secondBlockTermNumber & StringTable.ReadString(37224)
+                _maStandardError = _diagonalSqrt(_runningIndex + _arTermCount)
+                _maTermLabel = StringTable.ReadString(933881) & _maTermNumber & StringTable.ReadString(37224)
             Else
-                _secondBlockTermNumber = _runningIndex - _countD
-                _secondBlockLagStep = _groupsPerRow
-                _secondBlockEstimate = _spacingC(_secondBlockTermNumber)
-                _secondBlockStandardError = _diagonalSqrt(_runningIndex + _firstBlockTermCount)
-                _secondBlockTermLabel = StringTable.ReadString(933888) & _secondBlockTermNumber & StringTable.ReadString(37224)
+                _maTermNumber = _runningIndex - _maOrder
+                _maLagStep = _seasonalPeriod
+                _maEstimate = _seasonalMaCoefficients(_maTermNumber)
+                _maStandardError = _diagonalSqrt(_runningIndex + _arTermCount)
+                _maTermLabel = StringTable.ReadString(933888) & _maTermNumber & StringTable.ReadString(37224)
             End If
-            If _secondBlockStandardError > 0 Then
-                _secondBlockZValue = _secondBlockEstimate / _secondBlockStandardError
-                _secondBlockPValue = 2 * (1 - DistributionFunctions.NormalCdf(Math.Abs(_secondBlockZValue)))
+            If _maStandardError > 0 Then
+                _maZValue = _maEstimate / _maStandardError
+                _maPValue = 2 * (1 - DistributionFunctions.NormalCdf(Math.Abs(_maZValue)))
             Else
-                _secondBlockZValue = 0
-                _secondBlockPValue = 0
+                _maZValue = 0
+                _maPValue = 0
             End If
-            AutoReportModule.AppendValues(_secondBlockTermLabel, 0, _secondBlockEstimate, _decimalPlaces, _secondBlockStandardError, _decimalPlaces, _
-                ListSamples.FormatNumberValue(_secondBlockZValue, StringTable.ReadString(935199)), _decimalPlaces, _
-                ListSamples.FormatNumberValue(_secondBlockPValue, StringTable.ReadString(917582)), _decimalPlaces, _
+            AutoReportModule.AppendValues(_maTermLabel, 0, _maEstimate, _decimalPlaces, _maStandardError, _decimalPlaces, _
+                ListSamples.FormatNumberValue(_maZValue, StringTable.ReadString(935199)), _decimalPlaces, _
+                ListSamples.FormatNumberValue(_maPValue, StringTable.ReadString(917582)), _decimalPlaces, _
                 _heSection, "", 0)
         Next
         ' This is applied once, after both loops, so the layout covers every row appended above.
@@ -95,28 +95,28 @@ Partial Friend NotInheritable Class ProfileCalculator
         _weightMatrix(0, _iterationCount + 1) = _stepSizeAdjust
         _weightMatrix(1, _iterationCount + 1) = _convergedValue
         ' _frameIndex is shared by all four loops. Once four values are stored, each later loop
-        ' exits on its first pass, so earlier arrays take priority in the order _heDensities,
-        ' _spacingB, _spacingA, _spacingC.
+        ' exits on its first pass, so earlier arrays take priority in the order _arCoefficients,
+        ' _seasonalArCoefficients, _maCoefficients, _seasonalMaCoefficients.
         _frameIndex = 0
-        For _runningIndex = 1 To _countF
+        For _runningIndex = 1 To _arOrder
             _frameIndex = _frameIndex + 1
             If _frameIndex > 4 Then Exit For
-            _weightMatrix(_frameIndex + 1, _iterationCount + 1) = _heDensities(_runningIndex)
+            _weightMatrix(_frameIndex + 1, _iterationCount + 1) = _arCoefficients(_runningIndex)
         Next
-        For _runningIndex = 1 To _countA
+        For _runningIndex = 1 To _seasonalArOrder
             _frameIndex = _frameIndex + 1
             If _frameIndex > 4 Then Exit For
-            _weightMatrix(_frameIndex + 1, _iterationCount + 1) = _spacingB(_runningIndex)
+            _weightMatrix(_frameIndex + 1, _iterationCount + 1) = _seasonalArCoefficients(_runningIndex)
         Next
-        For _runningIndex = 1 To _countD
+        For _runningIndex = 1 To _maOrder
             _frameIndex = _frameIndex + 1
             If _frameIndex > 4 Then Exit For
-            _weightMatrix(_frameIndex + 1, _iterationCount + 1) = _spacingA(_runningIndex)
+            _weightMatrix(_frameIndex + 1, _iterationCount + 1) = _maCoefficients(_runningIndex)
         Next
-        For _runningIndex = 1 To _countB
+        For _runningIndex = 1 To _seasonalMaOrder
             _frameIndex = _frameIndex + 1
             If _frameIndex > 4 Then Exit For
-            _weightMatrix(_frameIndex + 1, _iterationCount + 1) = _spacingC(_runningIndex)
+            _weightMatrix(_frameIndex + 1, _iterationCount + 1) = _seasonalMaCoefficients(_runningIndex)
         Next
     End Sub
 

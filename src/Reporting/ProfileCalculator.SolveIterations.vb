@@ -12,16 +12,16 @@ Partial Friend NotInheritable Class ProfileCalculator
         Next
     End Sub
     Private Sub Solve()
-        ' First _countE passes at lag 1, then _countC passes at lag _groupsPerRow. Both loops stop
+        ' First _differenceOrder passes at lag 1, then _seasonalDifferenceOrder passes at lag _seasonalPeriod. Both loops stop
         ' at the first error.
         _nodeCountC = 1
-        For _nodeCountB = 1 To _countE
+        For _nodeCountB = 1 To _differenceOrder
             ComputeDifferences()
             If Len(_errorMessage) > 0 Then Exit Sub
         Next
         ChartHelpers.PollForCancel()
-        _nodeCountC = _groupsPerRow
-        For _nodeCountB = 1 To _countC
+        _nodeCountC = _seasonalPeriod
+        For _nodeCountB = 1 To _seasonalDifferenceOrder
             ComputeDifferences()
             If Len(_errorMessage) > 0 Then Exit Sub
         Next
@@ -31,7 +31,7 @@ Partial Friend NotInheritable Class ProfileCalculator
         ' 100 rows at lag 12 leave 88. The count is reduced before the check, so it stays reduced
         ' even when the error is set.
         _dataRowCount = _dataRowCount - _nodeCountC
-        If _dataRowCount < _countF + _countD + _countA + _countB Then
+        If _dataRowCount < _arOrder + _maOrder + _seasonalArOrder + _seasonalMaOrder Then
             _errorMessage = StringTable.ReadString(933731)
             Exit Sub
         End If
@@ -42,29 +42,29 @@ Partial Friend NotInheritable Class ProfileCalculator
         Next
     End Sub
     Private Sub InitializeIterationArrays()
-        ReDim _heDensities(_countF) ' Slope effect
-        ReDim _spacingA(_countD) ' Factor effect
-        ReDim _spacingB(_countA) ' Additional System effect
-        ReDim _spacingC(_countB) ' Additional Nugget effect
-        For _runningIndex = 1 To _countF
-            _heDensities(_runningIndex) = 0.1#
+        ReDim _arCoefficients(_arOrder) ' Slope effect
+        ReDim _maCoefficients(_maOrder) ' Factor effect
+        ReDim _seasonalArCoefficients(_seasonalArOrder) ' Additional System effect
+        ReDim _seasonalMaCoefficients(_seasonalMaOrder) ' Additional Nugget effect
+        For _runningIndex = 1 To _arOrder
+            _arCoefficients(_runningIndex) = 0.1#
         Next _runningIndex
-        For _runningIndex = 1 To _countA
-            _spacingB(_runningIndex) = 0.1
+        For _runningIndex = 1 To _seasonalArOrder
+            _seasonalArCoefficients(_runningIndex) = 0.1
         Next _runningIndex
-        For _runningIndex = 1 To _countD
-            _spacingA(_runningIndex) = 0.1#
+        For _runningIndex = 1 To _maOrder
+            _maCoefficients(_runningIndex) = 0.1#
         Next _runningIndex
-        For _runningIndex = 1 To _countB
-            _spacingC(_runningIndex) = 0.1#
+        For _runningIndex = 1 To _seasonalMaOrder
+            _seasonalMaCoefficients(_runningIndex) = 0.1#
         Next _runningIndex
         _vectorLength = _dataRowCount
-        If _countA + _countB = 0 Then
-            ' For example, _countF = 1 and _countD = 1 give 8.
-            _blockSize = 4 * (_countF + _countD)
+        If _seasonalArOrder + _seasonalMaOrder = 0 Then
+            ' For example, _arOrder = 1 and _maOrder = 1 give 8.
+            _blockSize = 4 * (_arOrder + _maOrder)
         Else
             ' For example, F = 1, D = 0, A = 1, B = 0 and 12 groups give 2 + 12 + 1 = 15.
-            _blockSize = 2 * (_countF + _countD) + (_countA * _groupsPerRow + _countB * _groupsPerRow) + 1
+            _blockSize = 2 * (_arOrder + _maOrder) + (_seasonalArOrder * _seasonalPeriod + _seasonalMaOrder * _seasonalPeriod) + 1
         End If
         ' The data is padded by a band on each side. For example, a block of 8 and 88 rows give 8
         ' + 1 + 88 + 8 + 2 = 107.
@@ -78,7 +78,7 @@ Partial Friend NotInheritable Class ProfileCalculator
         Next
         ChartHelpers.PollForCancel()
         'Build matrix labels
-        _nodeCount = _countF + _countA + _countD + _countB
+        _nodeCount = _arOrder + _seasonalArOrder + _maOrder + _seasonalMaOrder
         ReDim _codeList(_nodeCount) ' Variable labels
         ReDim _codeLabels(_nodeCount)
         ' Labels run F, A, D, B, matching the order of the effect arrays passed to
@@ -86,25 +86,25 @@ Partial Friend NotInheritable Class ProfileCalculator
         ' only while each count is below 1000.
         _labelCount = 0
         'Covariates
-        For _runningIndex = 1 To _countF
+        For _runningIndex = 1 To _arOrder
             _labelCount = _labelCount + 1
             _codeList(_labelCount) = 1000 + _runningIndex
             _codeLabels(_labelCount) = StringTable.ReadString(933865) & CStr(_runningIndex) & StringTable.ReadString(37224)
         Next _runningIndex
         ChartHelpers.PollForCancel()
-        For _runningIndex = 1 To _countA
+        For _runningIndex = 1 To _seasonalArOrder
             _labelCount = _labelCount + 1
             _codeList(_labelCount) = 2000 + _runningIndex
             _codeLabels(_labelCount) = StringTable.ReadString(933872) & CStr(_runningIndex) & StringTable.ReadString(37224)
         Next _runningIndex
         ChartHelpers.PollForCancel()
-        For _runningIndex = 1 To _countD
+        For _runningIndex = 1 To _maOrder
             _labelCount = _labelCount + 1
             _codeList(_labelCount) = 3000 + _runningIndex
             _codeLabels(_labelCount) = StringTable.ReadString(933881) & CStr(_runningIndex) & StringTable.ReadString(37224)
         Next _runningIndex
         ChartHelpers.PollForCancel()
-        For _runningIndex = 1 To _countB
+        For _runningIndex = 1 To _seasonalMaOrder
             _labelCount = _labelCount + 1
             _codeList(_labelCount) = 4000 + _runningIndex
             _codeLabels(_labelCount) = StringTable.ReadString(933888) & CStr(_runningIndex) & StringTable.ReadString(37224)
@@ -120,7 +120,7 @@ Partial Friend NotInheritable Class ProfileCalculator
         End If
         ReDim _weightMatrix(0 To _maxOrder + 1, 0 To _maxIterations + 1) ' Working table
 
-        Call RecursiveSmoother.SmoothAndMeasure(_forwardVector, _expandedVector, _backwardVector, _heDensities, _spacingB, _spacingA, _spacingC, _groupsPerRow, _bandOffset, _vectorLength, _matrixSize, _blockSize, _countF, _countD, _countA, _countB, _convergedValue)
+        Call RecursiveSmoother.SmoothAndMeasure(_forwardVector, _expandedVector, _backwardVector, _arCoefficients, _seasonalArCoefficients, _maCoefficients, _seasonalMaCoefficients, _seasonalPeriod, _bandOffset, _vectorLength, _matrixSize, _blockSize, _arOrder, _maOrder, _seasonalArOrder, _seasonalMaOrder, _convergedValue)
 
         ' -100 is the failure value returned through _convergedValue.
         If _convergedValue = -100 Then
@@ -150,7 +150,7 @@ L9399:
             Call ComputeFactors()
             If Len(_errorMessage) > 0 Then Exit Sub
 
-            Call RecursiveSmoother.SmoothAndMeasure(_forwardVector, _expandedVector, _backwardVector, _heDensities, _spacingB, _spacingA, _spacingC, _groupsPerRow, _bandOffset, _vectorLength, _matrixSize, _blockSize, _countF, _countD, _countA, _countB, _convergedValue)
+            Call RecursiveSmoother.SmoothAndMeasure(_forwardVector, _expandedVector, _backwardVector, _arCoefficients, _seasonalArCoefficients, _maCoefficients, _seasonalMaCoefficients, _seasonalPeriod, _bandOffset, _vectorLength, _matrixSize, _blockSize, _arOrder, _maOrder, _seasonalArOrder, _seasonalMaOrder, _convergedValue)
             If _convergedValue = -100 Then
                 Call ShowLoadError() : Exit Sub
             End If
@@ -173,7 +173,7 @@ L9399:
         Loop
         ' Residual scale is the deviance over the degrees of freedom, e.g. 88 rows and 4 effects
         ' give deviance / 84.
-        _residualVariance = _convergedValue / (_dataRowCount - _countF - _countD - _countA - _countB)
+        _residualVariance = _convergedValue / (_dataRowCount - _arOrder - _maOrder - _seasonalArOrder - _seasonalMaOrder)
         ' The parentheses pass _referenceValue by value, so the call cannot change the field.
         Call MatrixPrintHelpers.InvertWithDeterminant(_correlationMatrix, _nodeCount, _referenceLimit, (_referenceValue))
         'We have the variance-covariance matrix of effects

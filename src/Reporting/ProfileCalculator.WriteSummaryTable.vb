@@ -8,7 +8,7 @@ Partial Friend NotInheritable Class ProfileCalculator
       'Find the starting position of the rows
       If _outputMode = 1 Then
          _loopStartIndex = 1
-         If _groupsPerRow > 1 Then
+         If _seasonalPeriod > 1 Then
             _columnStepCounter = _groupSize - 1
             _gridStepCounter = _baseCount
          Else
@@ -16,7 +16,7 @@ Partial Friend NotInheritable Class ProfileCalculator
             _gridStepCounter = _baseCount - 1
          End If
       Else
-         If _groupsPerRow > 1 Then
+         If _seasonalPeriod > 1 Then
             _columnStepCounter = _groupSize - 1
             _gridStepCounter = _baseCount
             ' Replay the stepping for the rows that are skipped here, so the two-part positions
@@ -75,7 +75,7 @@ Partial Friend NotInheritable Class ProfileCalculator
          ReDim _outputRow(8)
          _outputRow(1) = _seriesIndices(_currentIndex)
          _runningIndex = 1
-         If _groupsPerRow > 1 Then
+         If _seasonalPeriod > 1 Then
             _columnStepCounter += 1
             ' The column counter wraps to 1 after _groupStep and the row part of the position
             ' advances.

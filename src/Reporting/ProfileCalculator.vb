@@ -18,22 +18,22 @@ Partial Friend NotInheritable Class ProfileCalculator
     Private _pressureLow As Double
     Private _currentTabulatedValue As Double
     Private _frameIndex As Integer
-    Private _secondBlockPValue As Double
-    Private _secondBlockZValue As Double
-    Private _secondBlockTermLabel As String
-    Private _secondBlockStandardError As Double
-    Private _secondBlockEstimate As Double
-    Private _secondBlockLagStep As Integer
-    Private _secondBlockTermNumber As Integer
-    Private _firstBlockPValue As Double
-    Private _firstBlockZValue As Double
-    Private _firstBlockTermLabel As String
-    Private _firstBlockStandardError As Double
-    Private _firstBlockEstimate As Double
-    Private _firstBlockLagStep As Integer
-    Private _firstBlockTermNumber As Integer
-    Private _firstBlockTermCount As Integer
-    Private _secondBlockTermCount As Integer
+    Private _maPValue As Double
+    Private _maZValue As Double
+    Private _maTermLabel As String
+    Private _maStandardError As Double
+    Private _maEstimate As Double
+    Private _maLagStep As Integer
+    Private _maTermNumber As Integer
+    Private _arPValue As Double
+    Private _arZValue As Double
+    Private _arTermLabel As String
+    Private _arStandardError As Double
+    Private _arEstimate As Double
+    Private _arLagStep As Integer
+    Private _arTermNumber As Integer
+    Private _arTermCount As Integer
+    Private _maTermCount As Integer
     Private _bendingLabel As String
     Private _sectionLabel As String
     Private _percentVarianceExplained As Double
@@ -150,16 +150,16 @@ Partial Friend NotInheritable Class ProfileCalculator
     Private _extraCount As Integer
     Private _baseCount As Integer
     Private _groupSize As Integer
-    Private _groupsPerRow As Integer
+    Private _seasonalPeriod As Integer
     Private _groupStep As Integer
     Private _removeTrendFlag As Integer
     Private _removeMeanFlag As Integer
-    Private _countB As Integer
-    Private _countC As Integer
-    Private _countA As Integer
-    Private _countD As Integer
-    Private _countE As Integer
-    Private _countF As Integer
+    Private _seasonalMaOrder As Integer
+    Private _seasonalDifferenceOrder As Integer
+    Private _seasonalArOrder As Integer
+    Private _maOrder As Integer
+    Private _differenceOrder As Integer
+    Private _arOrder As Integer
     Private _interpolationFlag As Integer
 
 #End Region
@@ -206,10 +206,10 @@ Partial Friend NotInheritable Class ProfileCalculator
     Private _scaleVector() As Double
     Private _offsetVector() As Double
     Private _codeLabels() As String
-    Private _heDensities() As Double
-    Private _spacingA() As Double
-    Private _spacingB() As Double
-    Private _spacingC() As Double
+    Private _arCoefficients() As Double
+    Private _maCoefficients() As Double
+    Private _seasonalArCoefficients() As Double
+    Private _seasonalMaCoefficients() As Double
     ''' <summary>
     ''' Both dimensions are set together by ReDim. ReDim Preserve can only change the last
     ''' dimension, so resizing rows discards the contents.
