@@ -20,7 +20,7 @@ Partial Friend NotInheritable Class ProfileCalculator
         _rawValues = New Object(GlobalSettings.FirstRowIndex) {}
         ' Arrays are 1-based and slot 0 is unused.
         _seriesValues = New Double(_sampleCount) {}
-        _seriesIndices = New Integer(_sampleCount + _extraCount) {}
+        _seriesIndices = New Integer(_sampleCount + _forecastCount) {}
         _currentIndex = 0
         _minValue = 1.7E+308
         _maxValue = -1.7E+308
@@ -37,7 +37,7 @@ Partial Friend NotInheritable Class ProfileCalculator
                 ' Non-positive values are treated as missing when logs are requested, because
                 ' their logarithm is undefined.
                 If _invalidFlag = 1 Then io = -1.7E+308
-                If _interpolationFlag = 1 AndAlso io <= 0.0# Then
+                If _logTransformFlag = 1 AndAlso io <= 0.0# Then
                     io = -1.7E+308
                 End If
 
@@ -69,7 +69,7 @@ Partial Friend NotInheritable Class ProfileCalculator
         _validCount = _currentIndex
 
         'Ensure extra space on the series
-        For j As Integer = _sampleCount + 1 To _sampleCount + _extraCount
+        For j As Integer = _sampleCount + 1 To _sampleCount + _forecastCount
             _currentIndex += 1
             _seriesIndices(_currentIndex) = j
         Next
@@ -139,7 +139,7 @@ Partial Friend NotInheritable Class ProfileCalculator
             Next
         End If
 
-        If _interpolationFlag = 1 Then
+        If _logTransformFlag = 1 Then
             'Take logarithms of data
             For _currentIndex = 1 To _validCount
                 ' Only positive values are logged.
@@ -149,29 +149,29 @@ Partial Friend NotInheritable Class ProfileCalculator
         End If
 
         If _seasonalPeriod > 1 Then
-            _columnStepCounter = _groupSize - 1
-            _gridStepCounter = _baseCount
+            _seasonNumber = _firstSeasonNumber - 1
+            _cycleNumber = _firstCycleNumber
         Else
-            _gridStepCounter = _baseCount - 1
+            _cycleNumber = _firstCycleNumber - 1
         End If
 
-        _gridPositions = New Double(_validCount + _extraCount) {}
+        _gridPositions = New Double(_validCount + _forecastCount) {}
 
-        ' With _groupStep > 1 the positions are fractional. For a step of 4 starting at 10 they
-        ' run 10, 10.25, 10.5, 10.75, 11. Otherwise they run in whole numbers from _baseCount.
-        For _currentIndex = 1 To _validCount + _extraCount
-            If _groupStep > 1 Then
-                _columnStepCounter += 1
-                If _columnStepCounter > _groupStep Then
-                    _columnStepCounter = 1
-                    _gridStepCounter += 1
+        ' With _seasonsPerCycle > 1 the positions are fractional. For a step of 4 starting at 10 they
+        ' run 10, 10.25, 10.5, 10.75, 11. Otherwise they run in whole numbers from _firstCycleNumber.
+        For _currentIndex = 1 To _validCount + _forecastCount
+            If _seasonsPerCycle > 1 Then
+                _seasonNumber += 1
+                If _seasonNumber > _seasonsPerCycle Then
+                    _seasonNumber = 1
+                    _cycleNumber += 1
                 End If
 
-                _gridPositions(_currentIndex) = _gridStepCounter + (_columnStepCounter - 1) / _groupStep
+                _gridPositions(_currentIndex) = _cycleNumber + (_seasonNumber - 1) / _seasonsPerCycle
             Else
-                _gridStepCounter += 1
+                _cycleNumber += 1
                 _runningIndex += 1
-                _gridPositions(_currentIndex) = _gridStepCounter
+                _gridPositions(_currentIndex) = _cycleNumber
             End If
         Next
 

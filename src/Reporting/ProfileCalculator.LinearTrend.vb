@@ -51,7 +51,7 @@ Namespace Reporting
 			ReDim _baseVector(_rowTotal)
 			ReDim _accumulatedVector(_columnCount)
 
-			Dim seriesCount As Integer = SpecialFunctions.Add(_extraCount, 1)
+			Dim seriesCount As Integer = SpecialFunctions.Add(_forecastCount, 1)
 			_dimension = seriesCount
 			ReDim _widthVector(_dimension)
 
@@ -92,8 +92,8 @@ Namespace Reporting
 				Exit Sub
 			End If
 
-			_extendedCount = _vectorLength + _extraCount
-			ReDim _displacementVector(_extendedCount)
+			_extendedCount = _vectorLength + _forecastCount
+			ReDim _predictedValues(_extendedCount)
 
 			For _rowIndex = 1 To _extendedCount
 				_runningIndex = _rowIndex + _bandOffset
@@ -103,9 +103,9 @@ Namespace Reporting
 					' the term uses forecasts already computed, so each later step builds on
 					' earlier ones.
 					If _rowOffset <= _vectorLength + _bandOffset Then
-						_displacementVector(_rowIndex) = _displacementVector(_rowIndex) + _baseVector(_innerIndex) * _expandedVector(_rowOffset)
+						_predictedValues(_rowIndex) = _predictedValues(_rowIndex) + _baseVector(_innerIndex) * _expandedVector(_rowOffset)
 					Else
-						_displacementVector(_rowIndex) = _displacementVector(_rowIndex) + _baseVector(_innerIndex) * _displacementVector(_rowIndex - _innerIndex)
+						_predictedValues(_rowIndex) = _predictedValues(_rowIndex) + _baseVector(_innerIndex) * _predictedValues(_rowIndex - _innerIndex)
 					End If
 				Next
 				For _innerIndex = 1 To _columnCount
@@ -113,7 +113,7 @@ Namespace Reporting
 					' Lagged terms past the end of the data are left out, since no errors exist
 					' there.
 					If _rowOffset <= _vectorLength + _bandOffset Then
-						_displacementVector(_rowIndex) = _displacementVector(_rowIndex) - _accumulatedVector(_innerIndex) * _forwardVector(_rowOffset)
+						_predictedValues(_rowIndex) = _predictedValues(_rowIndex) - _accumulatedVector(_innerIndex) * _forwardVector(_rowOffset)
 					End If
 				Next
 			Next
@@ -122,16 +122,16 @@ Namespace Reporting
 
 			If _removeTrendFlag = 1 Then
 				For _runningIndex = 1 To _extendedCount
-					_displacementVector(_runningIndex) = _displacementVector(_runningIndex) + _trendIntercept + _trendSlope * _gridPositions(_runningIndex)
+					_predictedValues(_runningIndex) = _predictedValues(_runningIndex) + _trendIntercept + _trendSlope * _gridPositions(_runningIndex)
 				Next
 			ElseIf _removeMeanFlag = 1 Then
 				For _runningIndex = 1 To _extendedCount
-					_displacementVector(_runningIndex) = _displacementVector(_runningIndex) + _seriesMean
+					_predictedValues(_runningIndex) = _predictedValues(_runningIndex) + _seriesMean
 				Next
 			End If
 
-			ReDim _upperVector(_extendedCount)
-			ReDim _lowerVector(_extendedCount)
+			ReDim _upperLimits(_extendedCount)
+			ReDim _lowerLimits(_extendedCount)
 			ReDim _sumSquares(seriesCount)
 
 			' Running variance at horizon k is _residualVariance * (1 + w1² + ... + wk²). For example,
@@ -158,28 +158,28 @@ Namespace Reporting
 				' Rows inside the data all use the one-step width. Forecast rows widen with their
 				' distance past the end.
 				If _rowIndex <= _vectorLength Then
-					_upperVector(_rowIndex) = _displacementVector(_rowIndex) + _scaleFactor * _sumSquares(1)
-					_lowerVector(_rowIndex) = _displacementVector(_rowIndex) - _scaleFactor * _sumSquares(1)
+					_upperLimits(_rowIndex) = _predictedValues(_rowIndex) + _scaleFactor * _sumSquares(1)
+					_lowerLimits(_rowIndex) = _predictedValues(_rowIndex) - _scaleFactor * _sumSquares(1)
 				Else
-					_upperVector(_rowIndex) = _displacementVector(_rowIndex) + _scaleFactor * _sumSquares(_rowIndex - _vectorLength)
-					_lowerVector(_rowIndex) = _displacementVector(_rowIndex) - _scaleFactor * _sumSquares(_rowIndex - _vectorLength)
+					_upperLimits(_rowIndex) = _predictedValues(_rowIndex) + _scaleFactor * _sumSquares(_rowIndex - _vectorLength)
+					_lowerLimits(_rowIndex) = _predictedValues(_rowIndex) - _scaleFactor * _sumSquares(_rowIndex - _vectorLength)
 				End If
 
 				' The limits are built on the log10 scale first, so after this step they are no
 				' longer symmetric around the forecast.
-				If _interpolationFlag = 1 Then
-					_displacementVector(_rowIndex) = 10 ^ _displacementVector(_rowIndex)
-					_lowerVector(_rowIndex) = 10 ^ _lowerVector(_rowIndex)
-					_upperVector(_rowIndex) = 10 ^ _upperVector(_rowIndex)
+				If _logTransformFlag = 1 Then
+					_predictedValues(_rowIndex) = 10 ^ _predictedValues(_rowIndex)
+					_lowerLimits(_rowIndex) = 10 ^ _lowerLimits(_rowIndex)
+					_upperLimits(_rowIndex) = 10 ^ _upperLimits(_rowIndex)
 				End If
 
 				If _rowIndex <= _validCount Then
-					If _interpolationFlag = 1 Then
+					If _logTransformFlag = 1 Then
 						' The residual is taken on the original scale, so the series is raised
 						' back as well.
-						_residualVector(_rowIndex) = 10 ^ _seriesValues(_rowIndex) - _displacementVector(_rowIndex)
+						_residualVector(_rowIndex) = 10 ^ _seriesValues(_rowIndex) - _predictedValues(_rowIndex)
 					Else
-						_residualVector(_rowIndex) = _seriesValues(_rowIndex) - _displacementVector(_rowIndex)
+						_residualVector(_rowIndex) = _seriesValues(_rowIndex) - _predictedValues(_rowIndex)
 					End If
 
 					_meanResidual += _residualVector(_rowIndex)

@@ -30,7 +30,7 @@ Partial Friend NotInheritable Class ProfileCalculator
         _dimensionX = CInt(_panelObjects(32).V(0))
         _solveMode = CInt(_panelObjects(30).V(0))
 
-        _interpolationFlag = CInt(_panelObjects(2).V(0))
+        _logTransformFlag = CInt(_panelObjects(2).V(0))
         _arOrder = CInt(SpecialFunctions.ToDouble2(_panelObjects(5).V(0)))
         _differenceOrder = CInt(_panelObjects(6).V(0))
         _maOrder = CInt(SpecialFunctions.ToDouble2(_panelObjects(7).V(0)))
@@ -44,17 +44,17 @@ Partial Friend NotInheritable Class ProfileCalculator
         ' With all three counts zero, the group settings are forced to zero and panel items 11 and
         ' 12 are never read.
         If _seasonalArOrder + _seasonalDifferenceOrder + _seasonalMaOrder = 0 Then
-            _groupStep = 0
+            _seasonsPerCycle = 0
             _seasonalPeriod = 0
-            _groupSize = 0
+            _firstSeasonNumber = 0
         Else
-            _groupStep = CInt(SpecialFunctions.ToDouble2(_panelObjects(11).V(0)))
-            _seasonalPeriod = _groupStep
-            _groupSize = CInt(SpecialFunctions.ToDouble2(_panelObjects(12).V(0)))
+            _seasonsPerCycle = CInt(SpecialFunctions.ToDouble2(_panelObjects(11).V(0)))
+            _seasonalPeriod = _seasonsPerCycle
+            _firstSeasonNumber = CInt(SpecialFunctions.ToDouble2(_panelObjects(12).V(0)))
         End If
 
-        _baseCount = CInt(SpecialFunctions.ToDouble2(_panelObjects(13).V(0)))
-        _extraCount = CInt(SpecialFunctions.ToDouble2(_panelObjects(18).V(0)))
+        _firstCycleNumber = CInt(SpecialFunctions.ToDouble2(_panelObjects(13).V(0)))
+        _forecastCount = CInt(SpecialFunctions.ToDouble2(_panelObjects(18).V(0)))
         _maxIterations = CInt(SpecialFunctions.ToDouble2(_panelObjects(14).V(0)))
         _relativeTolerance = SpecialFunctions.ToDouble2(_panelObjects(15).V(0))
         _stepSizeAdjust = SpecialFunctions.ToDouble2(_panelObjects(16).V(0))
@@ -78,7 +78,7 @@ Partial Friend NotInheritable Class ProfileCalculator
         ' Keeps the bare display name before the prefix and suffix below decorate _prefixText.
         _suffixText = _prefixText
 
-        If _interpolationFlag = 1 Then _prefixText = StringTable.ReadString(933424) & _prefixText & StringTable.ReadString(37224)
+        If _logTransformFlag = 1 Then _prefixText = StringTable.ReadString(933424) & _prefixText & StringTable.ReadString(37224)
         ' The remove-trend flag wins over the remove-mean flag; at most one of the two texts is appended.
         If _removeTrendFlag = 1 Then
             _prefixText &= StringTable.ReadString(933437)

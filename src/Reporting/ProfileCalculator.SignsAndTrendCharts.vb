@@ -140,10 +140,10 @@ Partial Friend NotInheritable Class ProfileCalculator
             _lastIndex = 25
             'Send negative points
             For _currentIndex = 1 To _validCount
-                If _interpolationFlag = 0 OrElse _seriesValues(_currentIndex) = -1.7E+308 Then
+                If _logTransformFlag = 0 OrElse _seriesValues(_currentIndex) = -1.7E+308 Then
                     _currentTabulatedValue = _seriesValues(_currentIndex)
                 Else
-                    ' A nonzero _interpolationFlag means the stored values are base-10 logs, so
+                    ' A nonzero _logTransformFlag means the stored values are base-10 logs, so
                     ' they are converted back here. For example, 2 becomes 100.
                     _currentTabulatedValue = 10 ^ _seriesValues(_currentIndex)
                 End If
@@ -161,7 +161,7 @@ Partial Friend NotInheritable Class ProfileCalculator
             Next
             'group 2, the positive
             For _innerIndex = _validCount + 1 To _extendedCount
-                If _displacementVector(_innerIndex) <> -1.7E+308 Then
+                If _predictedValues(_innerIndex) <> -1.7E+308 Then
                     If _dimensionX = 0 Then
                         _pressureLow = _seriesIndices(_innerIndex)
                     Else
@@ -169,7 +169,7 @@ Partial Friend NotInheritable Class ProfileCalculator
                     End If
                     ' Points past _validCount go to series 1 only and carry lower and upper
                     ' bounds.
-                    KMPlotFileModule.AddDataPoint(_pressureLow, _displacementVector(_innerIndex), _lowerVector(_innerIndex), _upperVector(_innerIndex), -1, plotSeries(1).Groups(1))
+                    KMPlotFileModule.AddDataPoint(_pressureLow, _predictedValues(_innerIndex), _lowerLimits(_innerIndex), _upperLimits(_innerIndex), -1, plotSeries(1).Groups(1))
                 End If
             Next
             'Show to user

@@ -9,29 +9,29 @@ Partial Friend NotInheritable Class ProfileCalculator
       If _outputMode = 1 Then
          _loopStartIndex = 1
          If _seasonalPeriod > 1 Then
-            _columnStepCounter = _groupSize - 1
-            _gridStepCounter = _baseCount
+            _seasonNumber = _firstSeasonNumber - 1
+            _cycleNumber = _firstCycleNumber
          Else
-            ' Set one below _baseCount so the first row's position is _baseCount.
-            _gridStepCounter = _baseCount - 1
+            ' Set one below _firstCycleNumber so the first row's position is _firstCycleNumber.
+            _cycleNumber = _firstCycleNumber - 1
          End If
       Else
          If _seasonalPeriod > 1 Then
-            _columnStepCounter = _groupSize - 1
-            _gridStepCounter = _baseCount
+            _seasonNumber = _firstSeasonNumber - 1
+            _cycleNumber = _firstCycleNumber
             ' Replay the stepping for the rows that are skipped here, so the two-part positions
             ' continue where those rows would have ended.
             For _currentIndex = 1 To _validCount
-               _columnStepCounter += 1
-               If _columnStepCounter > _groupStep Then
-                  _columnStepCounter = 1
-                  _gridStepCounter += 1
+               _seasonNumber += 1
+               If _seasonNumber > _seasonsPerCycle Then
+                  _seasonNumber = 1
+                  _cycleNumber += 1
                End If
             Next
          Else
-            ' With _baseCount 1 and _validCount 10, the first printed position is 11, after the
+            ' With _firstCycleNumber 1 and _validCount 10, the first printed position is 11, after the
             ' observed rows.
-            _gridStepCounter = _validCount + _baseCount - 1
+            _cycleNumber = _validCount + _firstCycleNumber - 1
          End If
          _loopStartIndex = _validCount + 1
       End If
@@ -76,26 +76,26 @@ Partial Friend NotInheritable Class ProfileCalculator
          _outputRow(1) = _seriesIndices(_currentIndex)
          _runningIndex = 1
          If _seasonalPeriod > 1 Then
-            _columnStepCounter += 1
-            ' The column counter wraps to 1 after _groupStep and the row part of the position
+            _seasonNumber += 1
+            ' The season number wraps to 1 after _seasonsPerCycle and the cycle part of the position
             ' advances.
-            If _columnStepCounter > _groupStep Then
-               _columnStepCounter = 1
-               _gridStepCounter += 1
+            If _seasonNumber > _seasonsPerCycle Then
+               _seasonNumber = 1
+               _cycleNumber += 1
             End If
             _runningIndex += 1
-            _outputRow(_runningIndex) = _gridStepCounter & StringTable.ReadString(50523) & _columnStepCounter
+            _outputRow(_runningIndex) = _cycleNumber & StringTable.ReadString(50523) & _seasonNumber
          Else
-            _gridStepCounter += 1
+            _cycleNumber += 1
             _runningIndex += 1
-            _outputRow(_runningIndex) = _gridStepCounter
+            _outputRow(_runningIndex) = _cycleNumber
          End If
-         _savedMidValue = _displacementVector(_currentIndex)
-         _savedLowerValue = _lowerVector(_currentIndex)
-         _savedUpperValue = _upperVector(_currentIndex)
+         _savedMidValue = _predictedValues(_currentIndex)
+         _savedLowerValue = _lowerLimits(_currentIndex)
+         _savedUpperValue = _upperLimits(_currentIndex)
          If _outputMode = 1 Then
             If _currentIndex <= _validCount Then
-               If _interpolationFlag = 0 Then
+               If _logTransformFlag = 0 Then
                   _currentTabulatedValue = _seriesValues(_currentIndex)
                Else
                   ' The series is held as base-10 logarithms here, so a stored 2 is shown as 100
@@ -144,9 +144,9 @@ Partial Friend NotInheritable Class ProfileCalculator
          Exit Sub
       End If
       For _currentIndex = 1 To _extendedCount
-         _savedMidValue = _displacementVector(_currentIndex)
-         _savedLowerValue = _lowerVector(_currentIndex)
-         _savedUpperValue = _upperVector(_currentIndex)
+         _savedMidValue = _predictedValues(_currentIndex)
+         _savedLowerValue = _lowerLimits(_currentIndex)
+         _savedUpperValue = _upperLimits(_currentIndex)
          ' _runningIndex and _currentIndex are the same fields used while printing, so the two
          ' routines must not run inside each other.
          For _runningIndex = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable

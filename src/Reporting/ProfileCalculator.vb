@@ -99,8 +99,8 @@ Partial Friend NotInheritable Class ProfileCalculator
     Private _maxDeviation As Double
     Private _sectionCountB As Integer
     Private _runningIndex As Integer
-    Private _gridStepCounter As Integer
-    Private _columnStepCounter As Integer
+    Private _cycleNumber As Integer
+    Private _seasonNumber As Integer
     Private _innerIndex As Integer
     Private _leftBoundary As Double
     Private _rightBoundary As Double
@@ -147,11 +147,11 @@ Partial Friend NotInheritable Class ProfileCalculator
     Private _stepSizeAdjust As Double
     Private _relativeTolerance As Double
     Private _maxIterations As Integer
-    Private _extraCount As Integer
-    Private _baseCount As Integer
-    Private _groupSize As Integer
+    Private _forecastCount As Integer
+    Private _firstCycleNumber As Integer
+    Private _firstSeasonNumber As Integer
     Private _seasonalPeriod As Integer
-    Private _groupStep As Integer
+    Private _seasonsPerCycle As Integer
     Private _removeTrendFlag As Integer
     Private _removeMeanFlag As Integer
     Private _seasonalMaOrder As Integer
@@ -160,7 +160,7 @@ Partial Friend NotInheritable Class ProfileCalculator
     Private _maOrder As Integer
     Private _differenceOrder As Integer
     Private _arOrder As Integer
-    Private _interpolationFlag As Integer
+    Private _logTransformFlag As Integer
 
 #End Region
 
@@ -193,7 +193,7 @@ Partial Friend NotInheritable Class ProfileCalculator
     Private _seriesValues() As Double
     Private _seriesIndices() As Integer
     Private _gridPositions() As Double
-    Private _displacementVector() As Double
+    Private _predictedValues() As Double
     Private _residualVector() As Double
     Private _forwardVector() As Double
     Private _expandedVector() As Double
@@ -224,8 +224,8 @@ Partial Friend NotInheritable Class ProfileCalculator
     Private _momentVector() As Double
     Private _shearVector() As Double
     Private _accumulatedVector() As Double
-    Private _upperVector() As Double
-    Private _lowerVector() As Double
+    Private _upperLimits() As Double
+    Private _lowerLimits() As Double
     Private _sumSquares() As Double
     Private _stressVector() As Double
     Private _strainVector() As Double
