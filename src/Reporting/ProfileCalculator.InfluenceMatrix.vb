@@ -3,7 +3,7 @@ Namespace Reporting
 
         ''' <summary>
         ''' Solves the scaled normal equations from BuildInfluenceMatrix and adds each resulting
-        ''' step to the table entry named in _codeList. All arrays are 1-based, and index 0 is left
+        ''' step to the table entry named in _coefficientCodes. All arrays are 1-based, and index 0 is left
         ''' unused.
         ''' </summary>
         Private Sub ComputeFactors()
@@ -29,34 +29,34 @@ Namespace Reporting
             Next
             MatrixPrintHelpers.InvertWithDeterminant(_jacobianMatrix, _nodeCount, _referenceLimit, GlobalSettings.ChartScale)
             ' When the value returned in _referenceLimit is below GlobalSettings.ChartScale, only
-            ' an error text is set. No table changes, and _deflectionVector keeps its previous
+            ' an error text is set. No table changes, and _coefficientSteps keeps its previous
             ' contents.
             If _referenceLimit < GlobalSettings.ChartScale Then
                 _errorMessage = StringTable.ReadString(933993)
                 Return
             End If
-            ReDim _deflectionVector(_nodeCount)
+            ReDim _coefficientSteps(_nodeCount)
             ChartHelpers.PollForCancel()
             For _runningIndex = 1 To _nodeCount
                 For _innerIndex = 1 To _nodeCount
-                    _deflectionVector(_runningIndex) = _deflectionVector(_runningIndex) + _jacobianMatrix(_runningIndex, _innerIndex) * _curvatureVector(_innerIndex)
+                    _coefficientSteps(_runningIndex) = _coefficientSteps(_runningIndex) + _jacobianMatrix(_runningIndex, _innerIndex) * _curvatureVector(_innerIndex)
                 Next
                 ' Dividing by the moment again turns the scaled solution back into the units of
                 ' the original parameter.
-                _deflectionVector(_runningIndex) = _deflectionVector(_runningIndex) / _momentVector(_runningIndex)
+                _coefficientSteps(_runningIndex) = _coefficientSteps(_runningIndex) / _momentVector(_runningIndex)
                 ' Each code packs group*1000 + index, so 2015 means group 2, index 15, and the
                 ' index must stay below 1000. Any group other than 1, 2 or 3 goes to _seasonalMaCoefficients.
-                _tableGroup = CInt(Int(_codeList(_runningIndex) / 1000))
-                _currentIndex = CInt(_codeList(_runningIndex) - _tableGroup * 1000)
-                Select Case _tableGroup
+                _coefficientGroup = CInt(Int(_coefficientCodes(_runningIndex) / 1000))
+                _currentIndex = CInt(_coefficientCodes(_runningIndex) - _coefficientGroup * 1000)
+                Select Case _coefficientGroup
                     Case 1
-                        _arCoefficients(_currentIndex) = _arCoefficients(_currentIndex) + _deflectionVector(_runningIndex)
+                        _arCoefficients(_currentIndex) = _arCoefficients(_currentIndex) + _coefficientSteps(_runningIndex)
                     Case 2
-                        _seasonalArCoefficients(_currentIndex) = _seasonalArCoefficients(_currentIndex) + _deflectionVector(_runningIndex)
+                        _seasonalArCoefficients(_currentIndex) = _seasonalArCoefficients(_currentIndex) + _coefficientSteps(_runningIndex)
                     Case 3
-                        _maCoefficients(_currentIndex) = _maCoefficients(_currentIndex) + _deflectionVector(_runningIndex)
+                        _maCoefficients(_currentIndex) = _maCoefficients(_currentIndex) + _coefficientSteps(_runningIndex)
                     Case Else
-                        _seasonalMaCoefficients(_currentIndex) = _seasonalMaCoefficients(_currentIndex) + _deflectionVector(_runningIndex)
+                        _seasonalMaCoefficients(_currentIndex) = _seasonalMaCoefficients(_currentIndex) + _coefficientSteps(_runningIndex)
                 End Select
             Next
         End Sub
@@ -69,20 +69,20 @@ Namespace Reporting
         Private Sub BuildInfluenceMatrix()
             ReDim _transformMatrix(_nodeCount, _matrixSize)
             For _runningIndex = 1 To _nodeCount
-                _tableGroup = CInt(Int(_codeList(_runningIndex) / 1000))
-                _currentIndex = CInt(_codeList(_runningIndex) - _tableGroup * 1000)
-                Select Case _tableGroup
+                _coefficientGroup = CInt(Int(_coefficientCodes(_runningIndex) / 1000))
+                _currentIndex = CInt(_coefficientCodes(_runningIndex) - _coefficientGroup * 1000)
+                Select Case _coefficientGroup
                     Case 1
-                        _savedTemperature = _arCoefficients(_currentIndex)
+                        _savedCoefficient = _arCoefficients(_currentIndex)
                         _arCoefficients(_currentIndex) = _arCoefficients(_currentIndex) + _stepSize
                     Case 2
-                        _savedTemperature = _seasonalArCoefficients(_currentIndex)
+                        _savedCoefficient = _seasonalArCoefficients(_currentIndex)
                         _seasonalArCoefficients(_currentIndex) = _seasonalArCoefficients(_currentIndex) + _stepSize
                     Case 3
-                        _savedTemperature = _maCoefficients(_currentIndex)
+                        _savedCoefficient = _maCoefficients(_currentIndex)
                         _maCoefficients(_currentIndex) = _maCoefficients(_currentIndex) + _stepSize
                     Case Else
-                        _savedTemperature = _seasonalMaCoefficients(_currentIndex)
+                        _savedCoefficient = _seasonalMaCoefficients(_currentIndex)
                         _seasonalMaCoefficients(_currentIndex) = _seasonalMaCoefficients(_currentIndex) + _stepSize
                 End Select
                 RecursiveSmoother.SmoothAndMeasure(_priorVector, _expandedVector, _backwardVector, _arCoefficients, _seasonalArCoefficients, _maCoefficients, _seasonalMaCoefficients, _seasonalPeriod, _bandOffset, _vectorLength, _matrixSize, _blockSize, _arOrder, _maOrder, _seasonalArOrder, _seasonalMaOrder, _convergedValue)
@@ -93,15 +93,15 @@ Namespace Reporting
                 End If
                 ' Restoring the value before the next parameter keeps each row a change in one
                 ' parameter only.
-                Select Case _tableGroup
+                Select Case _coefficientGroup
                     Case 1
-                        _arCoefficients(_currentIndex) = _savedTemperature
+                        _arCoefficients(_currentIndex) = _savedCoefficient
                     Case 2
-                        _seasonalArCoefficients(_currentIndex) = _savedTemperature
+                        _seasonalArCoefficients(_currentIndex) = _savedCoefficient
                     Case 3
-                        _maCoefficients(_currentIndex) = _savedTemperature
+                        _maCoefficients(_currentIndex) = _savedCoefficient
                     Case Else
-                        _seasonalMaCoefficients(_currentIndex) = _savedTemperature
+                        _seasonalMaCoefficients(_currentIndex) = _savedCoefficient
                 End Select
                 For _innerIndex = 1 To _matrixSize
                     _transformMatrix(_runningIndex, _innerIndex) = (_forwardVector(_innerIndex) - _priorVector(_innerIndex)) / _stepSize
@@ -127,23 +127,23 @@ Namespace Reporting
         End Sub
 
         ''' <summary>
-        ''' Undoes ComputeFactors by subtracting the same _deflectionVector through the same code
-        ''' decoding. It is valid only after ComputeFactors ran to the end and _codeList has not
+        ''' Undoes ComputeFactors by subtracting the same _coefficientSteps through the same code
+        ''' decoding. It is valid only after ComputeFactors ran to the end and _coefficientCodes has not
         ''' changed.
         ''' </summary>
         Private Sub RemoveContributions()
             For _runningIndex = 1 To _nodeCount
-                _tableGroup = CInt(Int(_codeList(_runningIndex) / 1000))
-                _currentIndex = CInt(_codeList(_runningIndex) - _tableGroup * 1000)
-                Select Case _tableGroup
+                _coefficientGroup = CInt(Int(_coefficientCodes(_runningIndex) / 1000))
+                _currentIndex = CInt(_coefficientCodes(_runningIndex) - _coefficientGroup * 1000)
+                Select Case _coefficientGroup
                     Case 1
-                        _arCoefficients(_currentIndex) = _arCoefficients(_currentIndex) - _deflectionVector(_runningIndex)
+                        _arCoefficients(_currentIndex) = _arCoefficients(_currentIndex) - _coefficientSteps(_runningIndex)
                     Case 2
-                        _seasonalArCoefficients(_currentIndex) = _seasonalArCoefficients(_currentIndex) - _deflectionVector(_runningIndex)
+                        _seasonalArCoefficients(_currentIndex) = _seasonalArCoefficients(_currentIndex) - _coefficientSteps(_runningIndex)
                     Case 3
-                        _maCoefficients(_currentIndex) = _maCoefficients(_currentIndex) - _deflectionVector(_runningIndex)
+                        _maCoefficients(_currentIndex) = _maCoefficients(_currentIndex) - _coefficientSteps(_runningIndex)
                     Case Else
-                        _seasonalMaCoefficients(_currentIndex) = _seasonalMaCoefficients(_currentIndex) - _deflectionVector(_runningIndex)
+                        _seasonalMaCoefficients(_currentIndex) = _seasonalMaCoefficients(_currentIndex) - _coefficientSteps(_runningIndex)
                 End Select
             Next
         End Sub

@@ -16,7 +16,7 @@ Partial Friend NotInheritable Class ProfileCalculator
                     ' Only the first _nodeCount of the four heading slots get a code label. The
                     ' rest stay empty, because the ReDim above clears them.
                     If _runningIndex <= _nodeCount Then
-                        _reportRow(_runningIndex) = _codeLabels(_runningIndex)
+                        _reportRow(_runningIndex) = _coefficientLabels(_runningIndex)
                     End If
                 Next _runningIndex
                 Call AutoReportModule.ApplyRulerJustifications(_rulerTable(7), _heSection)
@@ -69,12 +69,12 @@ Partial Friend NotInheritable Class ProfileCalculator
         Call ListSamples.RemoveAllOccurrences(_sectionLabel, StringTable.ReadString(50523))
         ' With no groups per row, a fixed label replaces the count breakdown.
         If _seasonalPeriod = 0 Then
-            _bendingLabel = StringTable.ReadString(934533)
+            _seasonalOrderText = StringTable.ReadString(934533)
         Else
-            _bendingLabel = StringTable.ReadString(37525) & _seasonalArOrder & StringTable.ReadString(37484) & _seasonalDifferenceOrder & StringTable.ReadString(37484) & _seasonalMaOrder & StringTable.ReadString(934582) & _seasonalPeriod
+            _seasonalOrderText = StringTable.ReadString(37525) & _seasonalArOrder & StringTable.ReadString(37484) & _seasonalDifferenceOrder & StringTable.ReadString(37484) & _seasonalMaOrder & StringTable.ReadString(934582) & _seasonalPeriod
         End If
         Call AutoReportModule.AppendValues(_labelTable(48), 0, _prefixText, 0, _heSection, "", 0)
-        Call AutoReportModule.AppendValues(_labelTable(44), 0, _labelTable(45) & _sectionLabel & StringTable.ReadString(934605) & _labelTable(46) & _bendingLabel, 0, _heSection, "", 0)
+        Call AutoReportModule.AppendValues(_labelTable(44), 0, _labelTable(45) & _sectionLabel & StringTable.ReadString(934605) & _labelTable(46) & _seasonalOrderText, 0, _heSection, "", 0)
         ' The remove-trend flag takes precedence. The mean line is written only when the remove-trend flag
         ' is not 1.
         If _removeTrendFlag = 1 Then
@@ -152,7 +152,7 @@ Partial Friend NotInheritable Class ProfileCalculator
         Dim j As Integer
         j = 0
 
-        Call AutoReportModule.FillMatrixTable(j, _matPrint, _correlationMatrix, _codeLabels, _codeLabels, _codeLabels, _heSection, MatrixPrintHelpers.Defaults.Center)
+        Call AutoReportModule.FillMatrixTable(j, _matPrint, _correlationMatrix, _coefficientLabels, _coefficientLabels, _coefficientLabels, _heSection, MatrixPrintHelpers.Defaults.Center)
     End Sub
 
     Private Sub WriteFooterLines()

@@ -18,7 +18,7 @@ Partial Friend NotInheritable Class ProfileCalculator
                 _arTermNumber = _runningIndex
                 _arLagStep = 1
                 _arEstimate = _arCoefficients(_runningIndex)
-                _arStandardError = _diagonalSqrt(_runningIndex)
+                _arStandardError = _standardErrors(_runningIndex)
                 _arTermLabel = StringTable.ReadString(933865) & _arTermNumber & StringTable.ReadString(37224)
             Else
                 ' Rows after the first _arOrder switch to _seasonalArCoefficients, starting again at 1. For
@@ -26,9 +26,9 @@ Partial Friend NotInheritable Class ProfileCalculator
                 _arTermNumber = _runningIndex - _arOrder
                 _arLagStep = _seasonalPeriod
                 _arEstimate = _seasonalArCoefficients(_arTermNumber)
-                ' _diagonalSqrt is indexed by the running row, not by the split index, so its
+                ' _standardErrors is indexed by the running row, not by the split index, so its
                 ' entries run on continuously across both parts.
-                _arStandardError = _diagonalSqrt(_runningIndex)
+                _arStandardError = _standardErrors(_runningIndex)
                 _arTermLabel = StringTable.ReadString(933872) & _arTermNumber & StringTable.ReadString(37224)
             End If
             If _arTermNumber > 0 Then
@@ -57,14 +57,14 @@ Partial Friend NotInheritable Class ProfileCalculator
                 _maEstimate = _maCoefficients(_runningIndex)
                 ' The standard errors for this block follow the first block's _arTermCount
                 ' entries. For example, with _arTermCount = 3, row 1 here reads
-                ' _diagonalSqrt(4).
-                _maStandardError = _diagonalSqrt(_runningIndex + _arTermCount)
+                ' _standardErrors(4).
+                _maStandardError = _standardErrors(_runningIndex + _arTermCount)
                 _maTermLabel = StringTable.ReadString(933881) & _maTermNumber & StringTable.ReadString(37224)
             Else
                 _maTermNumber = _runningIndex - _maOrder
                 _maLagStep = _seasonalPeriod
                 _maEstimate = _seasonalMaCoefficients(_maTermNumber)
-                _maStandardError = _diagonalSqrt(_runningIndex + _arTermCount)
+                _maStandardError = _standardErrors(_runningIndex + _arTermCount)
                 _maTermLabel = StringTable.ReadString(933888) & _maTermNumber & StringTable.ReadString(37224)
             End If
             If _maStandardError > 0 Then
@@ -148,28 +148,28 @@ Partial Friend NotInheritable Class ProfileCalculator
                     _currentTabulatedValue = 10 ^ _seriesValues(_currentIndex)
                 End If
                 If _dimensionX = 0 Then
-                    _pressureLow = _seriesIndices(_currentIndex)
+                    _plotXValue = _seriesIndices(_currentIndex)
                 Else
-                    _pressureLow = _gridPositions(_currentIndex)
+                    _plotXValue = _gridPositions(_currentIndex)
                 End If
                 ' Entries exactly equal to -1.7E+308 are skipped and never plotted.
                 If _currentTabulatedValue <> -1.7E+308 Then
                     ' The same point is added to both series.
-                    KMPlotFileModule.AddDataPoint(_pressureLow, _currentTabulatedValue, plotSeries(1).Groups(1))
-                    KMPlotFileModule.AddDataPoint(_pressureLow, _currentTabulatedValue, plotSeries(2).Groups(1))
+                    KMPlotFileModule.AddDataPoint(_plotXValue, _currentTabulatedValue, plotSeries(1).Groups(1))
+                    KMPlotFileModule.AddDataPoint(_plotXValue, _currentTabulatedValue, plotSeries(2).Groups(1))
                 End If
             Next
             'group 2, the positive
             For _innerIndex = _validCount + 1 To _extendedCount
                 If _predictedValues(_innerIndex) <> -1.7E+308 Then
                     If _dimensionX = 0 Then
-                        _pressureLow = _seriesIndices(_innerIndex)
+                        _plotXValue = _seriesIndices(_innerIndex)
                     Else
-                        _pressureLow = _gridPositions(_innerIndex)
+                        _plotXValue = _gridPositions(_innerIndex)
                     End If
                     ' Points past _validCount go to series 1 only and carry lower and upper
                     ' bounds.
-                    KMPlotFileModule.AddDataPoint(_pressureLow, _predictedValues(_innerIndex), _lowerLimits(_innerIndex), _upperLimits(_innerIndex), -1, plotSeries(1).Groups(1))
+                    KMPlotFileModule.AddDataPoint(_plotXValue, _predictedValues(_innerIndex), _lowerLimits(_innerIndex), _upperLimits(_innerIndex), -1, plotSeries(1).Groups(1))
                 End If
             Next
             'Show to user

@@ -79,8 +79,8 @@ Partial Friend NotInheritable Class ProfileCalculator
         ChartHelpers.PollForCancel()
         'Build matrix labels
         _nodeCount = _arOrder + _seasonalArOrder + _maOrder + _seasonalMaOrder
-        ReDim _codeList(_nodeCount) ' Variable labels
-        ReDim _codeLabels(_nodeCount)
+        ReDim _coefficientCodes(_nodeCount) ' Variable labels
+        ReDim _coefficientLabels(_nodeCount)
         ' Labels run F, A, D, B, matching the order of the effect arrays passed to
         ' SmoothAndMeasure. Rows of the correlation matrix follow this order. Codes stay distinct
         ' only while each count is below 1000.
@@ -88,26 +88,26 @@ Partial Friend NotInheritable Class ProfileCalculator
         'Covariates
         For _runningIndex = 1 To _arOrder
             _labelCount = _labelCount + 1
-            _codeList(_labelCount) = 1000 + _runningIndex
-            _codeLabels(_labelCount) = StringTable.ReadString(933865) & CStr(_runningIndex) & StringTable.ReadString(37224)
+            _coefficientCodes(_labelCount) = 1000 + _runningIndex
+            _coefficientLabels(_labelCount) = StringTable.ReadString(933865) & CStr(_runningIndex) & StringTable.ReadString(37224)
         Next _runningIndex
         ChartHelpers.PollForCancel()
         For _runningIndex = 1 To _seasonalArOrder
             _labelCount = _labelCount + 1
-            _codeList(_labelCount) = 2000 + _runningIndex
-            _codeLabels(_labelCount) = StringTable.ReadString(933872) & CStr(_runningIndex) & StringTable.ReadString(37224)
+            _coefficientCodes(_labelCount) = 2000 + _runningIndex
+            _coefficientLabels(_labelCount) = StringTable.ReadString(933872) & CStr(_runningIndex) & StringTable.ReadString(37224)
         Next _runningIndex
         ChartHelpers.PollForCancel()
         For _runningIndex = 1 To _maOrder
             _labelCount = _labelCount + 1
-            _codeList(_labelCount) = 3000 + _runningIndex
-            _codeLabels(_labelCount) = StringTable.ReadString(933881) & CStr(_runningIndex) & StringTable.ReadString(37224)
+            _coefficientCodes(_labelCount) = 3000 + _runningIndex
+            _coefficientLabels(_labelCount) = StringTable.ReadString(933881) & CStr(_runningIndex) & StringTable.ReadString(37224)
         Next _runningIndex
         ChartHelpers.PollForCancel()
         For _runningIndex = 1 To _seasonalMaOrder
             _labelCount = _labelCount + 1
-            _codeList(_labelCount) = 4000 + _runningIndex
-            _codeLabels(_labelCount) = StringTable.ReadString(933888) & CStr(_runningIndex) & StringTable.ReadString(37224)
+            _coefficientCodes(_labelCount) = 4000 + _runningIndex
+            _coefficientLabels(_labelCount) = StringTable.ReadString(933888) & CStr(_runningIndex) & StringTable.ReadString(37224)
         Next _runningIndex
         ChartHelpers.PollForCancel()
         ' Estimate the variance components
@@ -178,10 +178,10 @@ L9399:
         Call MatrixPrintHelpers.InvertWithDeterminant(_correlationMatrix, _nodeCount, _referenceLimit, (_referenceValue))
         'We have the variance-covariance matrix of effects
         ChartHelpers.PollForCancel()
-        ReDim _diagonalSqrt(_nodeCount) 'Standard errors
+        ReDim _standardErrors(_nodeCount) 'Standard errors
         ' Standard errors must be taken before the diagonal is overwritten with 1 below.
         For _runningIndex = 1 To _nodeCount
-            _diagonalSqrt(_runningIndex) = Math.Sqrt(_residualVariance * _correlationMatrix(_runningIndex, _runningIndex))
+            _standardErrors(_runningIndex) = Math.Sqrt(_residualVariance * _correlationMatrix(_runningIndex, _runningIndex))
         Next
         For _runningIndex = 1 To _nodeCount
             ' Only the upper triangle is computed and then mirrored. A pair with either variance

@@ -15,7 +15,7 @@ Partial Friend NotInheritable Class ProfileCalculator
     Private _tableRowCount As Integer
     Private _pointCount As Integer
     Private _unitLabel As String
-    Private _pressureLow As Double
+    Private _plotXValue As Double
     Private _currentTabulatedValue As Double
     Private _frameIndex As Integer
     Private _maPValue As Double
@@ -34,13 +34,13 @@ Partial Friend NotInheritable Class ProfileCalculator
     Private _arTermNumber As Integer
     Private _arTermCount As Integer
     Private _maTermCount As Integer
-    Private _bendingLabel As String
+    Private _seasonalOrderText As String
     Private _sectionLabel As String
     Private _percentVarianceExplained As Double
     Private _residualSumSquares As Double
     Private _sheetIndex As Integer
-    Private _savedTemperature As Double
-    Private _tableGroup As Integer
+    Private _savedCoefficient As Double
+    Private _coefficientGroup As Integer
     ''' <summary>
     ''' Flags here are Integer, not Boolean, so a test written as "= 1" and one written as "&lt;&gt;
     ''' 0" disagree for any value other than 0 or 1.
@@ -198,14 +198,14 @@ Partial Friend NotInheritable Class ProfileCalculator
     Private _forwardVector() As Double
     Private _expandedVector() As Double
     Private _priorVector() As Double
-    Private _diagonalSqrt() As Double
+    Private _standardErrors() As Double
     Private _backwardVector() As Double
-    Private _codeList() As Double
+    Private _coefficientCodes() As Double
     Private _weightVector() As Double
     Private _baseSeries() As Double
     Private _scaleVector() As Double
     Private _offsetVector() As Double
-    Private _codeLabels() As String
+    Private _coefficientLabels() As String
     Private _arCoefficients() As Double
     Private _maCoefficients() As Double
     Private _seasonalArCoefficients() As Double
@@ -230,7 +230,7 @@ Partial Friend NotInheritable Class ProfileCalculator
     Private _stressVector() As Double
     Private _strainVector() As Double
     Private _transformMatrix(,) As Double
-    Private _deflectionVector() As Double
+    Private _coefficientSteps() As Double
     Private _groupIndices() As Integer
     Private _formatStrings() As String
     Private _unitNames() As String
