@@ -7,17 +7,17 @@ Namespace Reporting
         ''' unused.
         ''' </summary>
         Private Sub ComputeFactors()
-            ReDim _jacobianMatrix(_nodeCount, _nodeCount)
-            ReDim _curvatureVector(_nodeCount)
-            ReDim _momentVector(_nodeCount)
-            For _runningIndex = 1 To _nodeCount
+            ReDim _jacobianMatrix(_coefficientCount, _coefficientCount)
+            ReDim _curvatureVector(_coefficientCount)
+            ReDim _momentVector(_coefficientCount)
+            For _runningIndex = 1 To _coefficientCount
                 ' Every diagonal entry of _correlationMatrix must be positive, because a zero one
                 ' makes the divisions below give Infinity or NaN. For example, a diagonal of 4
                 ' gives a moment of 2, and a product of 6 then gives a curvature of 3.
                 _momentVector(_runningIndex) = Math.Sqrt(_correlationMatrix(_runningIndex, _runningIndex))
                 _curvatureVector(_runningIndex) = _productVector(_runningIndex) / _momentVector(_runningIndex)
             Next
-            For _runningIndex = 1 To _nodeCount
+            For _runningIndex = 1 To _coefficientCount
                 ' After scaling, the diagonal would be exactly 1. Adding _stepSizeAdjust raises it
                 ' (0.01 gives 1.01), which shortens the resulting step.
                 _jacobianMatrix(_runningIndex, _runningIndex) = 1 + _stepSizeAdjust
@@ -27,7 +27,7 @@ Namespace Reporting
                     _jacobianMatrix(_runningIndex, _innerIndex) = _jacobianMatrix(_innerIndex, _runningIndex)
                 Next
             Next
-            MatrixPrintHelpers.InvertWithDeterminant(_jacobianMatrix, _nodeCount, _referenceLimit, GlobalSettings.ChartScale)
+            MatrixPrintHelpers.InvertWithDeterminant(_jacobianMatrix, _coefficientCount, _referenceLimit, GlobalSettings.ChartScale)
             ' When the value returned in _referenceLimit is below GlobalSettings.ChartScale, only
             ' an error text is set. No table changes, and _coefficientSteps keeps its previous
             ' contents.
@@ -35,10 +35,10 @@ Namespace Reporting
                 _errorMessage = StringTable.ReadString(933993)
                 Return
             End If
-            ReDim _coefficientSteps(_nodeCount)
+            ReDim _coefficientSteps(_coefficientCount)
             ChartHelpers.PollForCancel()
-            For _runningIndex = 1 To _nodeCount
-                For _innerIndex = 1 To _nodeCount
+            For _runningIndex = 1 To _coefficientCount
+                For _innerIndex = 1 To _coefficientCount
                     _coefficientSteps(_runningIndex) = _coefficientSteps(_runningIndex) + _jacobianMatrix(_runningIndex, _innerIndex) * _curvatureVector(_innerIndex)
                 Next
                 ' Dividing by the moment again turns the scaled solution back into the units of
@@ -67,8 +67,8 @@ Namespace Reporting
         ''' _stepSize. _stepSize must be nonzero.
         ''' </summary>
         Private Sub BuildInfluenceMatrix()
-            ReDim _transformMatrix(_nodeCount, _matrixSize)
-            For _runningIndex = 1 To _nodeCount
+            ReDim _transformMatrix(_coefficientCount, _matrixSize)
+            For _runningIndex = 1 To _coefficientCount
                 _coefficientGroup = CInt(Int(_coefficientCodes(_runningIndex) / 1000))
                 _currentIndex = CInt(_coefficientCodes(_runningIndex) - _coefficientGroup * 1000)
                 Select Case _coefficientGroup
@@ -107,19 +107,19 @@ Namespace Reporting
                     _transformMatrix(_runningIndex, _innerIndex) = (_forwardVector(_innerIndex) - _priorVector(_innerIndex)) / _stepSize
                 Next
             Next
-            ReDim _correlationMatrix(_nodeCount, _nodeCount)
-            ReDim _productVector(_nodeCount)
+            ReDim _correlationMatrix(_coefficientCount, _coefficientCount)
+            ReDim _productVector(_coefficientCount)
             ' Only the upper triangle is summed here, and the loop after this one mirrors it into
             ' the lower half.
             For _currentIndex = 1 To _matrixSize
-                For _runningIndex = 1 To _nodeCount
+                For _runningIndex = 1 To _coefficientCount
                     _productVector(_runningIndex) = _productVector(_runningIndex) + _transformMatrix(_runningIndex, _currentIndex) * _forwardVector(_currentIndex)
-                    For _innerIndex = _runningIndex To _nodeCount
+                    For _innerIndex = _runningIndex To _coefficientCount
                         _correlationMatrix(_runningIndex, _innerIndex) = _correlationMatrix(_runningIndex, _innerIndex) + _transformMatrix(_runningIndex, _currentIndex) * _transformMatrix(_innerIndex, _currentIndex)
                     Next
                 Next
             Next
-            For _runningIndex = 1 To _nodeCount
+            For _runningIndex = 1 To _coefficientCount
                 For _innerIndex = 1 To _runningIndex - 1
                     _correlationMatrix(_runningIndex, _innerIndex) = _correlationMatrix(_innerIndex, _runningIndex)
                 Next
@@ -132,7 +132,7 @@ Namespace Reporting
         ''' changed.
         ''' </summary>
         Private Sub RemoveContributions()
-            For _runningIndex = 1 To _nodeCount
+            For _runningIndex = 1 To _coefficientCount
                 _coefficientGroup = CInt(Int(_coefficientCodes(_runningIndex) / 1000))
                 _currentIndex = CInt(_coefficientCodes(_runningIndex) - _coefficientGroup * 1000)
                 Select Case _coefficientGroup

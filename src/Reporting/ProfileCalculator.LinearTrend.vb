@@ -15,10 +15,10 @@ Namespace Reporting
 				End If
 
 				ReDim _outputRow(5)
-				' Degrees of freedom are the pass index minus _nodeCount. Rows whose degrees of
+				' Degrees of freedom are the pass index minus _coefficientCount. Rows whose degrees of
 				' freedom are zero or negative are skipped entirely, so the table can start
 				' partway through the passes.
-				_upperBound = _runningIndex - _nodeCount
+				_upperBound = _runningIndex - _coefficientCount
 				If _upperBound > 0 Then
 					_outputRow(1) = _runningIndex
 					_outputRow(2) = _upperBound

@@ -13,9 +13,9 @@ Partial Friend NotInheritable Class ProfileCalculator
                 Call AutoReportModule.SetReportTitleOnly(_labelTable(2), 0, _heSection)
                 ReDim _reportRow(4)
                 For _runningIndex = 1 To 4
-                    ' Only the first _nodeCount of the four heading slots get a code label. The
+                    ' Only the first _coefficientCount of the four heading slots get a code label. The
                     ' rest stay empty, because the ReDim above clears them.
-                    If _runningIndex <= _nodeCount Then
+                    If _runningIndex <= _coefficientCount Then
                         _reportRow(_runningIndex) = _coefficientLabels(_runningIndex)
                     End If
                 Next _runningIndex
@@ -121,8 +121,8 @@ Partial Friend NotInheritable Class ProfileCalculator
     End Sub
     Private Sub ConfigureMatrixPrint()
         Call AutoReportModule.WriteSectionList(156, 49, _rulerMode, _sectionList)
-        ' Leaves room for four rows beyond the matrix's own _nodeCount rows.
-        GlobalSettings.CurrentSheetFormat.ExtraRows = 4 + _nodeCount
+        ' Leaves room for four rows beyond the matrix's own _coefficientCount rows.
+        GlobalSettings.CurrentSheetFormat.ExtraRows = 4 + _coefficientCount
         ' Options are reset before being assigned, so settings from an earlier print do not carry
         ' over.
         MatrixPrintHelpers.ResetPrintOptions(_matPrint)
@@ -141,10 +141,10 @@ Partial Friend NotInheritable Class ProfileCalculator
         _matPrint.BoldRowLabels = -1
         _matPrint.UnderlineHeaders = -1
         _matPrint.MatFormat = 1
-        ' The matrix is square, with _nodeCount rows and columns, and the same code labels serve
+        ' The matrix is square, with _coefficientCount rows and columns, and the same code labels serve
         ' for rows, columns and headings.
-        _matPrint.NumRows = _nodeCount
-        _matPrint.NumColumns = _nodeCount
+        _matPrint.NumRows = _coefficientCount
+        _matPrint.NumColumns = _coefficientCount
         _matPrint.MaxRows = GlobalSettings.CurrentSheetFormat.MaxRowCount
         _matPrint.MaxColumns = 6
         _matPrint.LabelRuler = _rulerTable(10)

@@ -141,11 +141,11 @@ Partial Friend NotInheritable Class ProfileCalculator
             'Send negative points
             For _currentIndex = 1 To _validCount
                 If _logTransformFlag = 0 OrElse _seriesValues(_currentIndex) = -1.7E+308 Then
-                    _currentTabulatedValue = _seriesValues(_currentIndex)
+                    _observedValue = _seriesValues(_currentIndex)
                 Else
                     ' A nonzero _logTransformFlag means the stored values are base-10 logs, so
                     ' they are converted back here. For example, 2 becomes 100.
-                    _currentTabulatedValue = 10 ^ _seriesValues(_currentIndex)
+                    _observedValue = 10 ^ _seriesValues(_currentIndex)
                 End If
                 If _dimensionX = 0 Then
                     _plotXValue = _seriesIndices(_currentIndex)
@@ -153,10 +153,10 @@ Partial Friend NotInheritable Class ProfileCalculator
                     _plotXValue = _gridPositions(_currentIndex)
                 End If
                 ' Entries exactly equal to -1.7E+308 are skipped and never plotted.
-                If _currentTabulatedValue <> -1.7E+308 Then
+                If _observedValue <> -1.7E+308 Then
                     ' The same point is added to both series.
-                    KMPlotFileModule.AddDataPoint(_plotXValue, _currentTabulatedValue, plotSeries(1).Groups(1))
-                    KMPlotFileModule.AddDataPoint(_plotXValue, _currentTabulatedValue, plotSeries(2).Groups(1))
+                    KMPlotFileModule.AddDataPoint(_plotXValue, _observedValue, plotSeries(1).Groups(1))
+                    KMPlotFileModule.AddDataPoint(_plotXValue, _observedValue, plotSeries(2).Groups(1))
                 End If
             Next
             'group 2, the positive

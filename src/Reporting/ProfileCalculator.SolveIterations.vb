@@ -14,23 +14,23 @@ Partial Friend NotInheritable Class ProfileCalculator
     Private Sub Solve()
         ' First _differenceOrder passes at lag 1, then _seasonalDifferenceOrder passes at lag _seasonalPeriod. Both loops stop
         ' at the first error.
-        _nodeCountC = 1
-        For _nodeCountB = 1 To _differenceOrder
+        _differenceLag = 1
+        For _differencePass = 1 To _differenceOrder
             ComputeDifferences()
             If Len(_errorMessage) > 0 Then Exit Sub
         Next
         ChartHelpers.PollForCancel()
-        _nodeCountC = _seasonalPeriod
-        For _nodeCountB = 1 To _seasonalDifferenceOrder
+        _differenceLag = _seasonalPeriod
+        For _differencePass = 1 To _seasonalDifferenceOrder
             ComputeDifferences()
             If Len(_errorMessage) > 0 Then Exit Sub
         Next
     End Sub
     Private Sub ComputeDifferences()
-        ' Each pass takes a lag-_nodeCountC difference, so the series shortens by the lag, e.g.
+        ' Each pass takes a lag-_differenceLag difference, so the series shortens by the lag, e.g.
         ' 100 rows at lag 12 leave 88. The count is reduced before the check, so it stays reduced
         ' even when the error is set.
-        _dataRowCount = _dataRowCount - _nodeCountC
+        _dataRowCount = _dataRowCount - _differenceLag
         If _dataRowCount < _arOrder + _maOrder + _seasonalArOrder + _seasonalMaOrder Then
             _errorMessage = StringTable.ReadString(933731)
             Exit Sub
@@ -38,7 +38,7 @@ Partial Friend NotInheritable Class ProfileCalculator
         For _currentIndex = 1 To _dataRowCount
             ' Ascending order lets this overwrite in place, because index i reads i + lag, which
             ' has not yet been written.
-            _baseSeries(_currentIndex) = _baseSeries(_currentIndex + _nodeCountC) - _baseSeries(_currentIndex)
+            _baseSeries(_currentIndex) = _baseSeries(_currentIndex + _differenceLag) - _baseSeries(_currentIndex)
         Next
     End Sub
     Private Sub InitializeIterationArrays()
@@ -78,43 +78,43 @@ Partial Friend NotInheritable Class ProfileCalculator
         Next
         ChartHelpers.PollForCancel()
         'Build matrix labels
-        _nodeCount = _arOrder + _seasonalArOrder + _maOrder + _seasonalMaOrder
-        ReDim _coefficientCodes(_nodeCount) ' Variable labels
-        ReDim _coefficientLabels(_nodeCount)
+        _coefficientCount = _arOrder + _seasonalArOrder + _maOrder + _seasonalMaOrder
+        ReDim _coefficientCodes(_coefficientCount) ' Variable labels
+        ReDim _coefficientLabels(_coefficientCount)
         ' Labels run F, A, D, B, matching the order of the effect arrays passed to
         ' SmoothAndMeasure. Rows of the correlation matrix follow this order. Codes stay distinct
         ' only while each count is below 1000.
-        _labelCount = 0
+        _coefficientNumber = 0
         'Covariates
         For _runningIndex = 1 To _arOrder
-            _labelCount = _labelCount + 1
-            _coefficientCodes(_labelCount) = 1000 + _runningIndex
-            _coefficientLabels(_labelCount) = StringTable.ReadString(933865) & CStr(_runningIndex) & StringTable.ReadString(37224)
+            _coefficientNumber = _coefficientNumber + 1
+            _coefficientCodes(_coefficientNumber) = 1000 + _runningIndex
+            _coefficientLabels(_coefficientNumber) = StringTable.ReadString(933865) & CStr(_runningIndex) & StringTable.ReadString(37224)
         Next _runningIndex
         ChartHelpers.PollForCancel()
         For _runningIndex = 1 To _seasonalArOrder
-            _labelCount = _labelCount + 1
-            _coefficientCodes(_labelCount) = 2000 + _runningIndex
-            _coefficientLabels(_labelCount) = StringTable.ReadString(933872) & CStr(_runningIndex) & StringTable.ReadString(37224)
+            _coefficientNumber = _coefficientNumber + 1
+            _coefficientCodes(_coefficientNumber) = 2000 + _runningIndex
+            _coefficientLabels(_coefficientNumber) = StringTable.ReadString(933872) & CStr(_runningIndex) & StringTable.ReadString(37224)
         Next _runningIndex
         ChartHelpers.PollForCancel()
         For _runningIndex = 1 To _maOrder
-            _labelCount = _labelCount + 1
-            _coefficientCodes(_labelCount) = 3000 + _runningIndex
-            _coefficientLabels(_labelCount) = StringTable.ReadString(933881) & CStr(_runningIndex) & StringTable.ReadString(37224)
+            _coefficientNumber = _coefficientNumber + 1
+            _coefficientCodes(_coefficientNumber) = 3000 + _runningIndex
+            _coefficientLabels(_coefficientNumber) = StringTable.ReadString(933881) & CStr(_runningIndex) & StringTable.ReadString(37224)
         Next _runningIndex
         ChartHelpers.PollForCancel()
         For _runningIndex = 1 To _seasonalMaOrder
-            _labelCount = _labelCount + 1
-            _coefficientCodes(_labelCount) = 4000 + _runningIndex
-            _coefficientLabels(_labelCount) = StringTable.ReadString(933888) & CStr(_runningIndex) & StringTable.ReadString(37224)
+            _coefficientNumber = _coefficientNumber + 1
+            _coefficientCodes(_coefficientNumber) = 4000 + _runningIndex
+            _coefficientLabels(_coefficientNumber) = StringTable.ReadString(933888) & CStr(_runningIndex) & StringTable.ReadString(37224)
         Next _runningIndex
         ChartHelpers.PollForCancel()
         ' Estimate the variance components
         _iterationCount = 0 ' We have not yet done an iteration.
         _stepSize = 0.01 ' Set the initial tolerance.
-        If _nodeCount < 4 Then
-            _maxOrder = _nodeCount
+        If _coefficientCount < 4 Then
+            _maxOrder = _coefficientCount
         Else
             _maxOrder = 4
         End If
@@ -175,18 +175,18 @@ L9399:
         ' give deviance / 84.
         _residualVariance = _convergedValue / (_dataRowCount - _arOrder - _maOrder - _seasonalArOrder - _seasonalMaOrder)
         ' The parentheses pass _referenceValue by value, so the call cannot change the field.
-        Call MatrixPrintHelpers.InvertWithDeterminant(_correlationMatrix, _nodeCount, _referenceLimit, (_referenceValue))
+        Call MatrixPrintHelpers.InvertWithDeterminant(_correlationMatrix, _coefficientCount, _referenceLimit, (_referenceValue))
         'We have the variance-covariance matrix of effects
         ChartHelpers.PollForCancel()
-        ReDim _standardErrors(_nodeCount) 'Standard errors
+        ReDim _standardErrors(_coefficientCount) 'Standard errors
         ' Standard errors must be taken before the diagonal is overwritten with 1 below.
-        For _runningIndex = 1 To _nodeCount
+        For _runningIndex = 1 To _coefficientCount
             _standardErrors(_runningIndex) = Math.Sqrt(_residualVariance * _correlationMatrix(_runningIndex, _runningIndex))
         Next
-        For _runningIndex = 1 To _nodeCount
+        For _runningIndex = 1 To _coefficientCount
             ' Only the upper triangle is computed and then mirrored. A pair with either variance
             ' not above ChartScale gets correlation 0.
-            For _innerIndex = _runningIndex + 1 To _nodeCount
+            For _innerIndex = _runningIndex + 1 To _coefficientCount
                 If _correlationMatrix(_runningIndex, _runningIndex) > GlobalSettings.ChartScale And _correlationMatrix(_innerIndex, _innerIndex) > GlobalSettings.ChartScale Then
                     _correlationMatrix(_runningIndex, _innerIndex) = _correlationMatrix(_runningIndex, _innerIndex) / Math.Sqrt(_correlationMatrix(_runningIndex, _runningIndex) * _correlationMatrix(_innerIndex, _innerIndex)) ' Correlations
                 Else

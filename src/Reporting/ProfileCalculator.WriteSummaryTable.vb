@@ -90,23 +90,23 @@ Partial Friend NotInheritable Class ProfileCalculator
             _runningIndex += 1
             _outputRow(_runningIndex) = _cycleNumber
          End If
-         _savedMidValue = _predictedValues(_currentIndex)
-         _savedLowerValue = _lowerLimits(_currentIndex)
-         _savedUpperValue = _upperLimits(_currentIndex)
+         _rowPredictedValue = _predictedValues(_currentIndex)
+         _rowLowerLimit = _lowerLimits(_currentIndex)
+         _rowUpperLimit = _upperLimits(_currentIndex)
          If _outputMode = 1 Then
             If _currentIndex <= _validCount Then
                If _logTransformFlag = 0 Then
-                  _currentTabulatedValue = _seriesValues(_currentIndex)
+                  _observedValue = _seriesValues(_currentIndex)
                Else
                   ' The series is held as base-10 logarithms here, so a stored 2 is shown as 100
                   ' and compared with the estimate on that scale.
-                  _currentTabulatedValue = 10.0 ^ _seriesValues(_currentIndex)
+                  _observedValue = 10.0 ^ _seriesValues(_currentIndex)
                End If
                _runningIndex += 1
-               _outputRow(_runningIndex) = ListSamples.FormatNumberValue(_currentTabulatedValue, _numberFormat)
+               _outputRow(_runningIndex) = ListSamples.FormatNumberValue(_observedValue, _numberFormat)
                _runningIndex += 1
                ' The difference is observed minus estimate.
-               _outputRow(_runningIndex) = ListSamples.FormatNumberValue(_currentTabulatedValue - _savedMidValue, _numberFormat)
+               _outputRow(_runningIndex) = ListSamples.FormatNumberValue(_observedValue - _rowPredictedValue, _numberFormat)
             Else
                ' Rows past the observed data leave both columns empty, which keeps later values in
                ' their own columns.
@@ -114,11 +114,11 @@ Partial Friend NotInheritable Class ProfileCalculator
             End If
          End If
          _runningIndex += 1
-         _outputRow(_runningIndex) = ListSamples.FormatNumberValue(_savedMidValue, _numberFormat)
+         _outputRow(_runningIndex) = ListSamples.FormatNumberValue(_rowPredictedValue, _numberFormat)
          _runningIndex += 1
-         _outputRow(_runningIndex) = ListSamples.FormatNumberValue(_savedLowerValue, _numberFormat)
+         _outputRow(_runningIndex) = ListSamples.FormatNumberValue(_rowLowerLimit, _numberFormat)
          _runningIndex += 1
-         _outputRow(_runningIndex) = ListSamples.FormatNumberValue(_savedUpperValue, _numberFormat)
+         _outputRow(_runningIndex) = ListSamples.FormatNumberValue(_rowUpperLimit, _numberFormat)
          Select Case _runningIndex
             Case 4
                AutoReportModule.AppendValues(_outputRow(1), 0, _outputRow(2), _decimalPlaces, _outputRow(3), _decimalPlaces, _outputRow(4), _decimalPlaces, _heSection, "", 0)
@@ -144,9 +144,9 @@ Partial Friend NotInheritable Class ProfileCalculator
          Exit Sub
       End If
       For _currentIndex = 1 To _extendedCount
-         _savedMidValue = _predictedValues(_currentIndex)
-         _savedLowerValue = _lowerLimits(_currentIndex)
-         _savedUpperValue = _upperLimits(_currentIndex)
+         _rowPredictedValue = _predictedValues(_currentIndex)
+         _rowLowerLimit = _lowerLimits(_currentIndex)
+         _rowUpperLimit = _upperLimits(_currentIndex)
          ' _runningIndex and _currentIndex are the same fields used while printing, so the two
          ' routines must not run inside each other.
          For _runningIndex = 1 To GlobalSettings.CurrentProcDataStorage.NumItemsAvailable
@@ -159,11 +159,11 @@ Partial Friend NotInheritable Class ProfileCalculator
                         ProcDataHelpers.StoreDouble(_residualVector(_currentIndex), _seriesIndices(_currentIndex), _runningIndex, 0)
                      End If
                   Case 2
-                     ProcDataHelpers.StoreDouble(_savedMidValue, _seriesIndices(_currentIndex), _runningIndex, 0)
+                     ProcDataHelpers.StoreDouble(_rowPredictedValue, _seriesIndices(_currentIndex), _runningIndex, 0)
                   Case 3
-                     ProcDataHelpers.StoreDouble(_savedLowerValue, _seriesIndices(_currentIndex), _runningIndex, 0)
+                     ProcDataHelpers.StoreDouble(_rowLowerLimit, _seriesIndices(_currentIndex), _runningIndex, 0)
                   Case 4
-                     ProcDataHelpers.StoreDouble(_savedUpperValue, _seriesIndices(_currentIndex), _runningIndex, 0)
+                     ProcDataHelpers.StoreDouble(_rowUpperLimit, _seriesIndices(_currentIndex), _runningIndex, 0)
                End Select
             End If
          Next

@@ -7,16 +7,16 @@ Partial Friend NotInheritable Class ProfileCalculator
     ''' Numeric fields start at zero and String fields at Nothing. A routine that reads one before
     ''' it is assigned gets that default rather than an error.
     ''' </summary>
-    Private _savedUpperValue As Double
-    Private _savedLowerValue As Double
-    Private _savedMidValue As Double
+    Private _rowUpperLimit As Double
+    Private _rowLowerLimit As Double
+    Private _rowPredictedValue As Double
     Private _loopStartIndex As Integer
     Private _headerTitle As String
     Private _tableRowCount As Integer
     Private _pointCount As Integer
     Private _unitLabel As String
     Private _plotXValue As Double
-    Private _currentTabulatedValue As Double
+    Private _observedValue As Double
     Private _frameIndex As Integer
     Private _maPValue As Double
     Private _maZValue As Double
@@ -54,9 +54,9 @@ Partial Friend NotInheritable Class ProfileCalculator
     Private _maxOrder As Integer
     Private _stepSize As Double
     Private _iterationCount As Integer
-    Private _labelCount As Integer
-    Private _nodeCountB As Integer
-    Private _nodeCountC As Integer
+    Private _coefficientNumber As Integer
+    Private _differencePass As Integer
+    Private _differenceLag As Integer
     Private _totalSumSquares As Double
     Private _indexSquaresSum As Double
     Private _crossProductSum As Double
@@ -84,7 +84,7 @@ Partial Friend NotInheritable Class ProfileCalculator
     Private _rowTotal As Integer
     Private _lowerBound As Double
     Private _upperBound As Double
-    Private _nodeCount As Integer
+    Private _coefficientCount As Integer
     Private _printedFlag As Integer
     Private _flagCounter As Integer
     Private _groupCount As Integer
