@@ -19,7 +19,7 @@ Partial Friend NotInheritable Class ReportBuilder
 				ColumnCount = Len(FactorStrings(FactorIndex, 0))
 				LetterIndex = 0
 				Hits = 1
-				Bolts = 1
+				TermDf = 1
 				Do
 					LetterIndex = LetterIndex + 1
 					Title = Mid(FactorStrings(FactorIndex, 0), LetterIndex, 1)
@@ -31,10 +31,10 @@ Partial Friend NotInheritable Class ReportBuilder
 						' Each character other than the two marker strings must be an uppercase
 						' letter: "A" reads Dimensions(1). With Hits = 1, letters of 3 and 4
 						' levels give (3-1)*(4-1) = 6.
-						Bolts = Bolts * (Dimensions(Asc(Title) - 64) - Hits)
+						TermDf = TermDf * (Dimensions(Asc(Title) - 64) - Hits)
 					End If
 				Loop While LetterIndex <> ColumnCount
-				Counts(FactorIndex) = Bolts
+				Counts(FactorIndex) = TermDf
 			End If
 			' A negative product, such as from a factor with zero levels, is shown as 0 degrees of
 			' freedom.
@@ -49,13 +49,13 @@ Partial Friend NotInheritable Class ReportBuilder
 	Private Sub BuildReport6()
 
 		If Config.Width > 0 Then
-			Average = Modulus / Config.Width
+			ErrorMeanSquare = ErrorSS / Config.Width
 		Else
-			Average = 0
+			ErrorMeanSquare = 0
 		End If
 		' Because this is Double division, a Height of 1 yields infinity or NaN rather than an
 		' error.
-		Area = Poisson / (Config.Height - 1)
+		TotalMeanSquare = TotalSS / (Config.Height - 1)
 
 		'Total Number of Groups
 		ActiveCount = 0
@@ -72,7 +72,7 @@ Partial Friend NotInheritable Class ReportBuilder
 					AutoReportModule.Invoke(Labels(30), 0, Labels(21), 0, Labels(79), 0, Labels(90), 0, Labels(27), 0, Labels(81), 0, Cursor)
 				End If
 				_rowValues = New Object(7) {}
-				Bolts = Counts(Hits)
+				TermDf = Counts(Hits)
 				Azimuth = 1
 
 				Select Case Hits
@@ -88,47 +88,47 @@ Partial Friend NotInheritable Class ReportBuilder
 						_rowValues(1) = StringTable.ReadString(1111267)
 				End Select
 
-				_rowValues(2) = Bolts
+				_rowValues(2) = TermDf
 				_rowValues(3) = Intervals(Hits)
 
-				If Bolts > 0 Then
-					MeanValue = Intervals(Hits) / Bolts
-					_rowValues(4) = MeanValue
+				If TermDf > 0 Then
+					TermMeanSquare = Intervals(Hits) / TermDf
+					_rowValues(4) = TermMeanSquare
 					If GroupKeys(Hits) > 0 Then
 						' If the term's key equals Bucket, the residual mean square and
 						' Config.Width form the denominator. Otherwise another term's mean square
 						' and degrees of freedom are used.
 						If GroupKeys(Hits) = Bucket Then
-							RunningAverage = Average
-							GroupSize = Config.Width
-							If GroupSize = 0 Then
-								RunningAverage = 0
+							DenominatorMeanSquare = ErrorMeanSquare
+							DenominatorDf = Config.Width
+							If DenominatorDf = 0 Then
+								DenominatorMeanSquare = 0
 							End If
 						Else
-							GroupSize = Counts(GroupKeys(Hits))
-							If GroupSize > 0 Then
-								RunningAverage = Intervals(GroupKeys(Hits)) / Counts(GroupKeys(Hits))
+							DenominatorDf = Counts(GroupKeys(Hits))
+							If DenominatorDf > 0 Then
+								DenominatorMeanSquare = Intervals(GroupKeys(Hits)) / Counts(GroupKeys(Hits))
 							Else
-								RunningAverage = 0
+								DenominatorMeanSquare = 0
 							End If
 						End If
 
-						If RunningAverage > 0 Then
+						If DenominatorMeanSquare > 0 Then
 
-							FlangeThickness = MeanValue / RunningAverage
-							FlangeWidth = Bolts
+							FRatio = TermMeanSquare / DenominatorMeanSquare
+							NumeratorDf = TermDf
 							' The p-value is 1 - CDF. For example, F = 4 on 2 and 10 df gives
 							' about 0.053. An F of 0 reports p = 1.
-							Fraction = DistributionFunctions.FDistributionCdf(FlangeThickness, FlangeWidth, GroupSize)
-							If FlangeThickness > 0 Then
-								Fraction = 1 - Fraction
+							PValue = DistributionFunctions.FDistributionCdf(FRatio, NumeratorDf, DenominatorDf)
+							If FRatio > 0 Then
+								PValue = 1 - PValue
 							Else
-								Fraction = 1
+								PValue = 1
 							End If
-							_rowValues(5) = ListSamples.FormatNumberValue(FlangeThickness, StringTable.ReadString(933700))
-							_rowValues(6) = ListSamples.FormatNumberValue(Fraction, StringTable.ReadString(917582))
+							_rowValues(5) = ListSamples.FormatNumberValue(FRatio, StringTable.ReadString(933700))
+							_rowValues(6) = ListSamples.FormatNumberValue(PValue, StringTable.ReadString(917582))
 							' The significance mark goes on the F-ratio cell, not on the p-value.
-							If Fraction >= 0 And Fraction < Coefficient Then
+							If PValue >= 0 And PValue < Coefficient Then
 								_rowValues(5) = _rowValues(5) & StringTable.ReadString(195739)
 							End If
 						End If
@@ -145,16 +145,16 @@ Partial Friend NotInheritable Class ReportBuilder
 		_rowValues = New Object(4) {}
 		_rowValues(1) = StringTable.ReadString(472338)
 		_rowValues(2) = Config.Width
-		_rowValues(3) = Modulus
+		_rowValues(3) = ErrorSS
 		If Config.Width > 0 Then
-			_rowValues(4) = Average
+			_rowValues(4) = ErrorMeanSquare
 		End If
 		AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), Alignment, _rowValues(4), Alignment, Cursor, "", 0)
 
 		_rowValues = New Object(3) {}
 		_rowValues(1) = Labels(32)
 		_rowValues(2) = Config.Height - 1
-		_rowValues(3) = Poisson
+		_rowValues(3) = TotalSS
 		AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, Cursor, "", 0)
 
 		AutoReportModule.AppendValues(Labels(43), 0, Config.Height, Alignment, Cursor, "", 0)

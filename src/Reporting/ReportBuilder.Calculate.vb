@@ -81,8 +81,8 @@ Namespace Reporting
                         For FactorIndex = 1 To Config.FactorCount
                             If Sizes(FactorIndex) = 1 Then
                                 FactorLength = Len(FactorStrings(FactorIndex, 0))
-                                Bolts = Counts(FactorIndex)
-                                For Hits = 1 To Bolts
+                                TermDf = Counts(FactorIndex)
+                                For Hits = 1 To TermDf
                                     ColumnIndex = ColumnIndex + 1
                                     Height = 1.0#
                                     ' Column Hits-1 is read as mixed-radix digits, one per letter
@@ -139,8 +139,8 @@ Namespace Reporting
                             For FactorIndex = 1 To Config.FactorCount
                                 If Sizes(FactorIndex) = 1 Then
                                     FactorLength = Len(FactorStrings(FactorIndex, 0))
-                                    Bolts = Counts(FactorIndex)
-                                    For Hits = 1 To Bolts
+                                    TermDf = Counts(FactorIndex)
+                                    For Hits = 1 To TermDf
                                         ColumnIndex = ColumnIndex + 1
                                         Height = 1.0#
                                         ResidueValue = Hits - 1
@@ -243,7 +243,7 @@ Namespace Reporting
                 End If
             Next
             ' The response's diagonal before any pivot is its total corrected sum of squares.
-            Poisson = Jacobian(Braces, Hangers)
+            TotalSS = Jacobian(Braces, Hangers)
             ' Error df = rows - 1 - all term columns, counting excluded terms too. For example, 20
             ' rows with terms of 2, 1 and 2 columns give 14.
             Counts(Bucket) = Config.RowCount - 1
@@ -266,7 +266,7 @@ Namespace Reporting
                 End If
             Next
             Config.ErrorDF = Counts(Bucket)
-            Modulus = Covariance(Braces, Hangers)
+            ErrorSS = Covariance(Braces, Hangers)
             Dimensions(3) = Stiffeners
             ReDim Loads(4)
             ReDim Coefficients(4)

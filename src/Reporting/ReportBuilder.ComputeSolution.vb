@@ -92,8 +92,8 @@ Namespace Reporting
                 For FactorIndex = 1 To Config.StartIndex
                     If Sizes(FactorIndex) = 1 Then
                         FactorLength = Len(FactorStrings(FactorIndex, 0))
-                        Bolts = Counts(FactorIndex)
-                        For Hits = 1 To Bolts
+                        TermDf = Counts(FactorIndex)
+                        For Hits = 1 To TermDf
                             ColumnIndex = ColumnIndex + 1
                             Height = 1
                             ' Hits - 1 is split into one digit per letter, each in base Dimensions

@@ -41,11 +41,11 @@ Namespace Reporting
                 _rowValues(7) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Loads(1) / LoadZ), Names(2))
                 _rowValues(3) = ListSamples.FormatNumberValue(100 * Loads(1) / LoadZ, Names(2))
             Else
-                ' Stresses(1) goes negative when MeanValue is below RunningAverage, and Math.Sqrt
-                ' then returns NaN for columns 4 and 5. For example, MeanValue 12, RunningAverage
+                ' Stresses(1) goes negative when TermMeanSquare is below DenominatorMeanSquare, and Math.Sqrt
+                ' then returns NaN for columns 4 and 5. For example, TermMeanSquare 12, DenominatorMeanSquare
                 ' 4 and Dimensions(3) 2 give 4. With Loads(4) = 4 the total is 8, column 3 shows
                 ' 50 and column 6 about 70.7.
-                Stresses(1) = (MeanValue - RunningAverage) / Dimensions(3)
+                Stresses(1) = (TermMeanSquare - DenominatorMeanSquare) / Dimensions(3)
                 Stresses(2) = Loads(4)
                 ' Stresses(3) is the denominator of every share in this layout, so the two
                 ' component shares add to 100.

@@ -7,14 +7,14 @@ Partial Friend NotInheritable Class ReportBuilder
     ''' its own copy. Numeric fields start at zero until they are assigned.
     ''' </summary>
     Private Depth As Double
-    Private Fraction As Double
-    Private FlangeWidth As Double
-    Private FlangeThickness As Double
-    Private GroupSize As Double
-    Private RunningAverage As Double
-    Private MeanValue As Double
-    Private Area As Double
-    Private Average As Double
+    Private PValue As Double
+    Private NumeratorDf As Double
+    Private FRatio As Double
+    Private DenominatorDf As Double
+    Private DenominatorMeanSquare As Double
+    Private TermMeanSquare As Double
+    Private TotalMeanSquare As Double
+    Private ErrorMeanSquare As Double
     ''' <summary>
     ''' String fields start as Nothing, not "". Concatenating with &amp; treats Nothing as empty,
     ''' but calling a member such as Length on it throws.
@@ -96,8 +96,8 @@ Partial Friend NotInheritable Class ReportBuilder
     Private Stress As Double
     Private Pressure As Double
     Private Density As Double
-    Private Modulus As Double
-    Private Poisson As Double
+    Private ErrorSS As Double
+    Private TotalSS As Double
     Private Sides As Integer
     Private Segments As Integer
     Private Nodes As Integer
@@ -115,7 +115,7 @@ Partial Friend NotInheritable Class ReportBuilder
     Private Spans As Integer
     Private ResidueValue As Integer
     Private Height As Double
-    Private Bolts As Integer
+    Private TermDf As Integer
     Private ColumnIndex As Integer
     Private Studs As Integer
     Private _sourceIndex As Integer
