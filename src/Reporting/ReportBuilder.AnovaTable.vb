@@ -128,7 +128,7 @@ Partial Friend NotInheritable Class ReportBuilder
 							_rowValues(5) = ListSamples.FormatNumberValue(FRatio, StringTable.ReadString(933700))
 							_rowValues(6) = ListSamples.FormatNumberValue(PValue, StringTable.ReadString(917582))
 							' The significance mark goes on the F-ratio cell, not on the p-value.
-							If PValue >= 0 And PValue < Coefficient Then
+							If PValue >= 0 And PValue < SignificanceLevel Then
 								_rowValues(5) = _rowValues(5) & StringTable.ReadString(195739)
 							End If
 						End If
@@ -136,7 +136,7 @@ Partial Friend NotInheritable Class ReportBuilder
 				End If
 
 				If Azimuth <> 0 Then
-					AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, Cursor, "", 0)
+					AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, Cursor, "", 0)
 				End If
 			End If
 		Next
@@ -149,15 +149,15 @@ Partial Friend NotInheritable Class ReportBuilder
 		If Config.Width > 0 Then
 			_rowValues(4) = ErrorMeanSquare
 		End If
-		AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), Alignment, _rowValues(4), Alignment, Cursor, "", 0)
+		AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, Cursor, "", 0)
 
 		_rowValues = New Object(3) {}
 		_rowValues(1) = Labels(32)
 		_rowValues(2) = Config.Height - 1
 		_rowValues(3) = TotalSS
-		AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, Cursor, "", 0)
+		AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, Cursor, "", 0)
 
-		AutoReportModule.AppendValues(Labels(43), 0, Config.Height, Alignment, Cursor, "", 0)
+		AutoReportModule.AppendValues(Labels(43), 0, Config.Height, ValuePrecision, Cursor, "", 0)
 
 		AutoReportModule.ApplyKeepTogetherLayout(Cursor, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.[Double], 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
 	End Sub 'BuildReport6

@@ -66,7 +66,7 @@ Partial Friend NotInheritable Class ReportBuilder
         '               MAIN LOOP OF THE REPORT.
         '----------------------------------------------------------------------------------------------------------------------------
 
-        For Cursor2 = 1 To HeaderRows
+        For CurrentTermLength = 1 To HeaderRows
             For FactorIndex = 1 To Config.StartIndex
                 ' Depth is the letter count of the model name, e.g. "AB" gives 2. A model is
                 ' plotted only on the pass matching its depth, and only if Sizes marks it as
@@ -74,7 +74,7 @@ Partial Friend NotInheritable Class ReportBuilder
                 Config.Depth = Len(FactorStrings(FactorIndex, 0))
                 ' Depth is the number of factors in the current ANOVA
                 ' Note: Boxplots are done one at a time.
-                If Config.Depth = Cursor2 And Sizes(FactorIndex) = 1 Then
+                If Config.Depth = CurrentTermLength And Sizes(FactorIndex) = 1 Then
 
                     Config.Depth = Len(FactorStrings(FactorIndex, 0))
 

@@ -60,29 +60,29 @@ Partial Friend NotInheritable Class ReportBuilder
         ' Two terms and two factors are always used, whatever count was found above.
         Config.TermCount = 2 : Config.FactorCount = 2
         Digits = 0 : Prefix = StringTable.ReadString(639277)
-        Attempts = CInt(_panelObjects(20).V(0))
-        Retries = CInt(_panelObjects(30).V(0))
+        ShowFactorRows = CInt(_panelObjects(20).V(0))
+        ShowModelBoxPlots = CInt(_panelObjects(30).V(0))
         Seed = CInt(_panelObjects(37).V(0))
-        Timeout = CInt(_panelObjects(50).V(0))
+        ShowFactorBoxPlots = CInt(_panelObjects(50).V(0))
         Generation = CInt(_panelObjects(57).V(0))
-        Delay = CInt(_panelObjects(40).V(0))
+        ShowBoxPlotData = CInt(_panelObjects(40).V(0))
         Epoch = CInt(_panelObjects(47).V(0))
-        Backlog = CInt(_panelObjects(19).V(0))
-        Floor = CInt(_panelObjects(18).V(0))
-        Ceiling = CInt(_panelObjects(16).V(0))
-        Budget = CInt(_panelObjects(17).V(0))
-        Quota = CInt(_panelObjects(15).V(0))
-        Signal = CInt(_panelObjects(21).V(0))
+        ShowAnovaTable = CInt(_panelObjects(19).V(0))
+        ShowVarianceComponents = CInt(_panelObjects(18).V(0))
+        ShowStudyVariation = CInt(_panelObjects(16).V(0))
+        ShowToleranceTable = CInt(_panelObjects(17).V(0))
+        ShowRatioRows = CInt(_panelObjects(15).V(0))
+        ShowFittedMeansTable = CInt(_panelObjects(21).V(0))
 
-		Alignment = CInt(_panelObjects(8).V(0))
+		ValuePrecision = CInt(_panelObjects(8).V(0))
         ' A panel value of 1 maps to 0, and any other value maps to 2.
-        If Alignment = 1 Then Alignment = 0 Else Alignment = 2
+        If ValuePrecision = 1 Then ValuePrecision = 0 Else ValuePrecision = 2
         Sign = 4 : ReDim Names(Sign)
-        ' Slots 9 to 12 give four names. A value of 0 picks a fixed label by Alignment, and a
+        ' Slots 9 to 12 give four names. A value of 0 picks a fixed label by ValuePrecision, and a
         ' value n > 0 builds a mask from n - 1.
         For InnerIndex = 1 To Sign : Hits = CInt(_panelObjects(8 + InnerIndex).V(0))
             Select Case Hits
-                Case 0 : If Alignment = 2 Then Names(InnerIndex) = StringTable.ReadString(181898) Else Names(InnerIndex) = StringTable.ReadString(2885)
+                Case 0 : If ValuePrecision = 2 Then Names(InnerIndex) = StringTable.ReadString(181898) Else Names(InnerIndex) = StringTable.ReadString(2885)
                 Case Else : Names(InnerIndex) = CurveFitting.BuildNumberMask(Hits - 1, 20, True)
             End Select
         Next InnerIndex
@@ -90,8 +90,8 @@ Partial Friend NotInheritable Class ReportBuilder
         ' A sheet with no non-empty rows stops here.
         Spans = ProcDataHelpers.GetNonEmptyRowCount() : SampleCount = Spans : Multiplicity = 1 : Quantity = SampleCount : If Quantity <= 0 Then Source = Labels(29) : GoTo ErrorDescription
         ' This turns a percentage into its complement fraction. For example, 95 gives 0.05.
-        Coefficient = 1 - SpecialFunctions.ToDouble2(_panelObjects(7).V(0)) / 100
-        Identifier = Format(Coefficient, StringTable.ReadString(1110637))
+        SignificanceLevel = 1 - SpecialFunctions.ToDouble2(_panelObjects(7).V(0)) / 100
+        Identifier = Format(SignificanceLevel, StringTable.ReadString(1110637))
         FactorTypes(2).Fixed = 1 : [Set] = 3 : ReDim Groups([Set]) : FactorTypes([Set]).Fixed = -1 : Groups(1) = [Set]
         PatternTables.BuildTables(Config.FactorCount, [Set], Config.RowCount, Bucket, Indexes, FactorStrings, Groups, Counts, FactorTypes)
         ' After every occurrence of the table string is removed and the rest is upper-cased, a
@@ -107,30 +107,30 @@ Partial Friend NotInheritable Class ReportBuilder
         If Config.ResultCount > 0 Then
             Call ComputeSolution() : Call ChartHelpers.PollForCancel()
             ' Options are integers used as flags, and any nonzero value enables them.
-            If Retries Then Call BuildReport7()
+            If ShowModelBoxPlots Then Call BuildReport7()
             Call ChartHelpers.PollForCancel()
-            If Delay Then Call BuildBoxPlotData()
-            Call ChartHelpers.PollForCancel() : If Timeout Then Call BuildReport4()
+            If ShowBoxPlotData Then Call BuildBoxPlotData()
+            Call ChartHelpers.PollForCancel() : If ShowFactorBoxPlots Then Call BuildReport4()
             If Gain = 0 Then Gain = 1 : GlobalSettings.CurrentSheetFormat.Anchored = 0 : Cursor.Ptt.Title = Labels(1) : Cursor.Ptt.Line1a = StringTable.ReadString(1110650) : GlobalSettings.CurrentSheetFormat.ActiveFlag = 0
             Call ChartHelpers.PollForCancel()
             ' With several factors, Indices is used as it stands.
             If RequestedFactorCount = 1 Then ReDim Indices(1) : Indices(1) = Factors(1).Var.VarNo
             Cursor.Ptt.Line1b = ProcDataHelpers.BuildRangeText(RequestedFactorCount, Indices, LabelSeed, 0.0#, 0) : Call WriteSectionTwelve()
-            Call ChartHelpers.PollForCancel() : If Attempts Then Call WriteFactorRows()
-            If Backlog Then Call BuildReport6()
-            If Floor Then Call BuildReport()
+            Call ChartHelpers.PollForCancel() : If ShowFactorRows Then Call WriteFactorRows()
+            If ShowAnovaTable Then Call BuildReport6()
+            If ShowVarianceComponents Then Call BuildReport()
             If Elevation = 0 Then
-                If Ceiling Then Call BuildReport3()
-                Call ChartHelpers.PollForCancel() : If Budget Then Call BuildReport5()
-                If Quota Then Call BuildReport2()
+                If ShowStudyVariation Then Call BuildReport3()
+                Call ChartHelpers.PollForCancel() : If ShowToleranceTable Then Call BuildReport5()
+                If ShowRatioRows Then Call BuildReport2()
                 Call ChartHelpers.PollForCancel()
             End If
-            If Signal Then Call WriteTable()
+            If ShowFittedMeansTable Then Call WriteTable()
             ' Runs only when at least one plot option is on. It builds three key lists, each made
             ' of two arrays joined end to end. For example, with Axial = 3 and Buckling = 2,
             ' Keys(1..3) holds Descriptions and Keys(4..5) holds Units. offset is reset to 0
             ' before the second and third lists.
-            Call ChartHelpers.PollForCancel() : If Retries <> 0 Or Delay <> 0 Or Timeout <> 0 Then Torsional = Axial + Buckling : ReDim Keys(Torsional) : For j = 1 To Axial : Keys(j) = Descriptions(j) : Next j : offset = offset + Axial : For k = 1 To Buckling : Keys(offset + k) = Units(k) : Next k : Cursor.FirstSectionTitle = 1 : Cursor.PictureSizeFlag = 0 : Call AutoReportModule.SyncState(Torsional, StringTable.ReadString(622408), 77, 76, 9, Keys, Bending, Labels, Rulers, Sections, Cursor) : Torsional = Fatigue + Creep : ReDim Keys(Torsional) : offset = 0 : For m = 1 To Fatigue : Keys(offset + m) = Formats(m) : Next m : offset = offset + Fatigue : For n = 1 To Creep : Keys(offset + n) = Expressions(n) : Next n : Cursor.FirstSectionTitle = 1 : Cursor.PictureSizeFlag = 0 : Call AutoReportModule.SyncState(Torsional, StringTable.ReadString(604970), 77, 76, 9, Keys, Bending, Labels, Rulers, Sections, Cursor) : Torsional = PageNumber + Damping : ReDim Keys(Torsional) : offset = 0 : For p = 1 To PageNumber : Keys(offset + p) = Messages(p) : Next p : offset = offset + PageNumber : For q = 1 To Damping : Keys(offset + q) = ExtraLabels(q) : Next q : Cursor.FirstSectionTitle = 1 : Cursor.PictureSizeFlag = 0 : Call AutoReportModule.SyncState(Torsional, StringTable.ReadString(622465), 77, 76, 9, Keys, Bending, Labels, Rulers, Sections, Cursor)
+            Call ChartHelpers.PollForCancel() : If ShowModelBoxPlots <> 0 Or ShowBoxPlotData <> 0 Or ShowFactorBoxPlots <> 0 Then Torsional = Axial + Buckling : ReDim Keys(Torsional) : For j = 1 To Axial : Keys(j) = Descriptions(j) : Next j : offset = offset + Axial : For k = 1 To Buckling : Keys(offset + k) = Units(k) : Next k : Cursor.FirstSectionTitle = 1 : Cursor.PictureSizeFlag = 0 : Call AutoReportModule.SyncState(Torsional, StringTable.ReadString(622408), 77, 76, 9, Keys, Bending, Labels, Rulers, Sections, Cursor) : Torsional = Fatigue + Creep : ReDim Keys(Torsional) : offset = 0 : For m = 1 To Fatigue : Keys(offset + m) = Formats(m) : Next m : offset = offset + Fatigue : For n = 1 To Creep : Keys(offset + n) = Expressions(n) : Next n : Cursor.FirstSectionTitle = 1 : Cursor.PictureSizeFlag = 0 : Call AutoReportModule.SyncState(Torsional, StringTable.ReadString(604970), 77, 76, 9, Keys, Bending, Labels, Rulers, Sections, Cursor) : Torsional = PageNumber + Damping : ReDim Keys(Torsional) : offset = 0 : For p = 1 To PageNumber : Keys(offset + p) = Messages(p) : Next p : offset = offset + PageNumber : For q = 1 To Damping : Keys(offset + q) = ExtraLabels(q) : Next q : Cursor.FirstSectionTitle = 1 : Cursor.PictureSizeFlag = 0 : Call AutoReportModule.SyncState(Torsional, StringTable.ReadString(622465), 77, 76, 9, Keys, Bending, Labels, Rulers, Sections, Cursor)
             Call ChartHelpers.PollForCancel()
         End If
         Call AutoReportModule.ReadSectionList(0, Bending, Sections, Labels) : _panel.BuildProcSettingsReport(1, Cursor)

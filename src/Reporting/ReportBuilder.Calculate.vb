@@ -294,7 +294,7 @@ Namespace Reporting
                 Betas(2) = Coefficients(3)
                 Gammas(1) = Counts(1)
                 Gammas(2) = Counts(3)
-                ProbabilityBounds.ComputeBounds(-2, Alphas, Betas, Gammas, Coefficient, Loads(1), Sigmas(1), Taus(1))
+                ProbabilityBounds.ComputeBounds(-2, Alphas, Betas, Gammas, SignificanceLevel, Loads(1), Sigmas(1), Taus(1))
             End If
             If Dimensions(1) * Dimensions(3) > 0 Then
                 Alphas(1) = 1.0# / (Dimensions(1) * Dimensions(3))
@@ -303,7 +303,7 @@ Namespace Reporting
                 Betas(2) = Coefficients(3)
                 Gammas(1) = Counts(2)
                 Gammas(2) = Counts(3)
-                ProbabilityBounds.ComputeBounds(-2, Alphas, Betas, Gammas, Coefficient, Loads(2), Sigmas(2), Taus(2))
+                ProbabilityBounds.ComputeBounds(-2, Alphas, Betas, Gammas, SignificanceLevel, Loads(2), Sigmas(2), Taus(2))
             End If
             If Dimensions(3) > 0 Then
                 Alphas(1) = 1.0# / Dimensions(3)
@@ -312,14 +312,14 @@ Namespace Reporting
                 Betas(2) = Coefficients(4)
                 Gammas(1) = Counts(3)
                 Gammas(2) = Counts(4)
-                ProbabilityBounds.ComputeBounds(-2, Alphas, Betas, Gammas, Coefficient, Loads(3), Sigmas(3), Taus(3))
+                ProbabilityBounds.ComputeBounds(-2, Alphas, Betas, Gammas, SignificanceLevel, Loads(3), Sigmas(3), Taus(3))
             End If
             ' Only the slots up to the count passed are set here. Later slots of Alphas, Betas and
             ' Gammas keep values from earlier calls.
             Alphas(1) = 1.0#
             Betas(1) = Coefficients(4)
             Gammas(1) = Counts(4)
-            ProbabilityBounds.ComputeBounds(1, Alphas, Betas, Gammas, Coefficient, Loads(4), Sigmas(4), Taus(4))
+            ProbabilityBounds.ComputeBounds(1, Alphas, Betas, Gammas, SignificanceLevel, Loads(4), Sigmas(4), Taus(4))
             If Dimensions(1) * Dimensions(3) > 0 Then
                 Alphas(1) = 1.0# / (Dimensions(1) * Dimensions(3))
                 ' With d1=2 and d3=2, the weights are 1/4, 1/4 and -1/2.
@@ -331,7 +331,7 @@ Namespace Reporting
                 Gammas(1) = Counts(2)
                 Gammas(2) = Counts(3)
                 Gammas(3) = Counts(4)
-                ProbabilityBounds.ComputeBounds(-3, Alphas, Betas, Gammas, Coefficient, Density, Pressure, Stress)
+                ProbabilityBounds.ComputeBounds(-3, Alphas, Betas, Gammas, SignificanceLevel, Density, Pressure, Stress)
             End If
             If Dimensions(1) * Dimensions(3) > 0 Then
                 Alphas(1) = 1.0# / (Dimensions(1) * Dimensions(3))
@@ -343,7 +343,7 @@ Namespace Reporting
                 Gammas(1) = Counts(2)
                 Gammas(2) = Counts(3)
                 Gammas(3) = Counts(4)
-                ProbabilityBounds.ComputeBounds(3, Alphas, Betas, Gammas, Coefficient, Strain, Rotation, Displacement)
+                ProbabilityBounds.ComputeBounds(3, Alphas, Betas, Gammas, SignificanceLevel, Strain, Rotation, Displacement)
             End If
             Alphas(1) = Dimensions(1)
             Alphas(2) = Dimensions(2)
@@ -356,7 +356,7 @@ Namespace Reporting
             Gammas(2) = Counts(2)
             Gammas(3) = Counts(3)
             Gammas(4) = Counts(4)
-            ProbabilityBounds.ComputeBounds(-4, Alphas, Betas, Gammas, Coefficient, Torque, Shear, Moment)
+            ProbabilityBounds.ComputeBounds(-4, Alphas, Betas, Gammas, SignificanceLevel, Torque, Shear, Moment)
             If Dimensions(1) * Dimensions(3) > 0 Then
                 Alphas(1) = 1.0# / Dimensions(2) / Dimensions(3)
                 Alphas(2) = 1.0# / Dimensions(1) / Dimensions(3)
@@ -372,7 +372,7 @@ Namespace Reporting
                 Gammas(2) = Counts(2)
                 Gammas(3) = Counts(3)
                 Gammas(4) = Counts(4)
-                ProbabilityBounds.ComputeBounds(4, Alphas, Betas, Gammas, Coefficient, LoadZ, LoadY, LoadX)
+                ProbabilityBounds.ComputeBounds(4, Alphas, Betas, Gammas, SignificanceLevel, LoadZ, LoadY, LoadX)
             End If
         End Sub
 

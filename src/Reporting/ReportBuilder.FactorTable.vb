@@ -12,9 +12,9 @@ Namespace Reporting
                     If ActiveCount = 1 Then
                         AutoReportModule.ApplyRulerJustifications(Rulers(4), Cursor)
                         AutoReportModule.SetReportTitleOnly(StringTable.ReadString(872310), 0, Cursor)
-                        ' The percentage is 100 times (1 - Coefficient), so a Coefficient of 0.05
+                        ' The percentage is 100 times (1 - SignificanceLevel), so a SignificanceLevel of 0.05
                         ' prints 95.
-                        AutoReportModule.Invoke(Labels(20), 0, "", 0, Labels(22), 0, StringTable.ReadString(423052), 0, StringTable.ReadString(370220) + CStr(100 * (1 - Coefficient)) + StringTable.ReadString(29421), 0, StringTable.ReadString(370291) + CStr(100 * (1 - Coefficient)) + StringTable.ReadString(29421), 0, Cursor)
+                        AutoReportModule.Invoke(Labels(20), 0, "", 0, Labels(22), 0, StringTable.ReadString(423052), 0, StringTable.ReadString(370220) + CStr(100 * (1 - SignificanceLevel)) + StringTable.ReadString(29421), 0, StringTable.ReadString(370291) + CStr(100 * (1 - SignificanceLevel)) + StringTable.ReadString(29421), 0, Cursor)
                         AutoReportModule.Invoke(Labels(30), 0, Labels(21), 0, Labels(26), 0, StringTable.ReadString(878299), 0, Labels(10), 0, Labels(10), 0, Cursor)
                     End If
                     ' The array is re-created for every row, so the Sigma and Tau cells stay empty
@@ -50,7 +50,7 @@ Namespace Reporting
                             _rowValues(5) = Sigmas(Hits)
                             _rowValues(6) = Taus(Hits)
                         End If
-                        AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, Cursor, "", 0)
+                        AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), 0, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, Cursor, "", 0)
                     End If
                 End If
             Next
@@ -72,8 +72,8 @@ Namespace Reporting
             Version = Revision
             ' Pass 0 writes the column headers and the overall row. Each later pass writes the
             ' terms of that length.
-            For Cursor2 = 0 To Config.FactorCount
-                If Cursor2 = 0 Then
+            For CurrentTermLength = 0 To Config.FactorCount
+                If CurrentTermLength = 0 Then
                     AddColumnHeaders()
                     Version = Revision
                     Scale = Baselines(0)
@@ -82,15 +82,15 @@ Namespace Reporting
                     _rowValues(2) = Exponents(0)
                     _rowValues(3) = ListSamples.FormatNumberValue(Scale, Names(4))
                     If Turns Then _rowValues(4) = ListSamples.FormatNumberValue(Scale - Pitch, Names(4))
-                    AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, Cursor, "", 0)
+                    AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, Cursor, "", 0)
                     Version = Version + 1
                 Else
 
                     For FactorIndex = 1 To Config.TermCount
                         Config.TermLength = Len(FactorStrings(FactorIndex, 0))
-                        ' Cursor2 is the term length, so main effects are written first, then
+                        ' Passes run by term length, so main effects are written first, then
                         ' two-way terms, and so on. Only terms whose Sizes entry is 1 get a block.
-                        If Config.TermLength = Cursor2 And Sizes(FactorIndex) = 1 Then
+                        If Config.TermLength = CurrentTermLength And Sizes(FactorIndex) = 1 Then
                             Config.TermLength = Len(FactorStrings(FactorIndex, 0))
 
                             ' Reset every factor's code to 0 so factors outside this term are left
@@ -144,7 +144,7 @@ Namespace Reporting
                                 _rowValues(2) = Serial
                                 _rowValues(3) = ListSamples.FormatNumberValue(Scale, Names(4))
                                 If Turns Then _rowValues(4) = ListSamples.FormatNumberValue(Scale - Pitch, Names(4))
-                                AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, Cursor, "", 0)
+                                AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, Cursor, "", 0)
                                 Version = Version + 1
                                 ' Advance only after the row is written, so the first row uses the
                                 ' codes set to 1 above.

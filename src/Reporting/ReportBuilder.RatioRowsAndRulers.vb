@@ -14,19 +14,19 @@ Partial Friend NotInheritable Class ReportBuilder
         _rowValues(1) = StringTable.ReadString(1111655)
         _rowValues(2) = Config.Height
         _rowValues(3) = Dimensions(1) * Dimensions(2) * Dimensions(3)
-        AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, Cursor, "", 0)
+        AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, Cursor, "", 0)
         ReDim _rowValues(2)
         _rowValues(1) = Mnemonic
         _rowValues(2) = Dimensions(1)
-        AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, Cursor, "", 0)
+        AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, Cursor, "", 0)
         ReDim _rowValues(2)
         _rowValues(1) = BaseTitle
         _rowValues(2) = Dimensions(2)
-        AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, Cursor, "", 0)
+        AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, Cursor, "", 0)
         ReDim _rowValues(2)
         _rowValues(1) = StringTable.ReadString(472338)
         _rowValues(2) = Dimensions(3)
-        AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, Cursor, "", 0)
+        AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, Cursor, "", 0)
         Dim footnote As String = ""
         ' The footnotes appear only when the product of the three dimensions exceeds
         ' Config.Height. For example, 10 * 3 * 3 = 90 adds them when Height is 80 but not when it
@@ -50,8 +50,8 @@ Partial Friend NotInheritable Class ReportBuilder
 
         AutoReportModule.ApplyRulerJustifications(Rulers(8), Cursor)
         AutoReportModule.SetReportTitleOnly(Labels(4), 0, Cursor)
-        ' The coverage text is 100 * (1 - Coefficient), so a Coefficient of 0.05 prints "95".
-        AutoReportModule.Invoke("", 0, StringTable.ReadString(370220) + CStr(100.0# * (1.0# - Coefficient)) + StringTable.ReadString(29421), 0, "", 0, StringTable.ReadString(370291) + CStr(100.0# * (1.0# - Coefficient)) + StringTable.ReadString(29421), 0, Cursor)
+        ' The coverage text is 100 * (1 - SignificanceLevel), so a SignificanceLevel of 0.05 prints "95".
+        AutoReportModule.Invoke("", 0, StringTable.ReadString(370220) + CStr(100.0# * (1.0# - SignificanceLevel)) + StringTable.ReadString(29421), 0, "", 0, StringTable.ReadString(370291) + CStr(100.0# * (1.0# - SignificanceLevel)) + StringTable.ReadString(29421), 0, Cursor)
         AutoReportModule.Invoke(Labels(11), 0, Labels(10), 0, Labels(13), 0, Labels(10), 0, Cursor)
         ReDim _rowValues(4)
         _rowValues(1) = StringTable.ReadString(1111838)
@@ -68,7 +68,7 @@ Partial Friend NotInheritable Class ReportBuilder
         If Moment * 2.0# >= 0.0# Then
             _rowValues(4) = ListSamples.FormatNumberValue(System.Math.Sqrt(System.Math.Abs(Moment + Moment)), Names(2))
         End If
-        AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, Cursor, "", 0)
+        AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, Cursor, "", 0)
         ReDim _rowValues(4)
         _rowValues(1) = StringTable.ReadString(1111877)
         If Shear >= 0.0# Then
@@ -80,7 +80,7 @@ Partial Friend NotInheritable Class ReportBuilder
         If Moment >= 0.0# Then
             _rowValues(4) = ListSamples.FormatNumberValue(System.Math.Sqrt(System.Math.Abs(Moment)), Names(2))
         End If
-        AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, Cursor, "", 0)
+        AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, Cursor, "", 0)
         ' Diameter must be positive to avoid dividing by zero. When it is not, both ratio rows and
         ' their notes are left out.
         If Diameter > 0.0# Then
@@ -91,7 +91,7 @@ Partial Friend NotInheritable Class ReportBuilder
             _rowValues(2) = ListSamples.FormatNumberValue(300.0# * System.Math.Sqrt(Rotation) / Diameter, Names(2))
             _rowValues(3) = ListSamples.FormatNumberValue(300.0# * System.Math.Sqrt(Strain) / Diameter, Names(2))
             _rowValues(4) = ListSamples.FormatNumberValue(300.0# * System.Math.Sqrt(Displacement) / Diameter, Names(2))
-            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, Cursor, "", 0)
+            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, Cursor, "", 0)
             ReDim _rowValues(4)
             _rowValues(1) = StringTable.ReadString(1111955)
             ' The factor is 600 instead of 300, so every cell in this row is exactly double the
@@ -99,7 +99,7 @@ Partial Friend NotInheritable Class ReportBuilder
             _rowValues(2) = ListSamples.FormatNumberValue(600.0# * System.Math.Sqrt(Rotation) / Diameter, Names(2))
             _rowValues(3) = ListSamples.FormatNumberValue(600.0# * System.Math.Sqrt(Strain) / Diameter, Names(2))
             _rowValues(4) = ListSamples.FormatNumberValue(600.0# * System.Math.Sqrt(Displacement) / Diameter, Names(2))
-            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, Cursor, "", 0)
+            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, Cursor, "", 0)
         End If
         ' The comparison is strict. Shear = 4.5 gives a root of exactly 3, which takes the Else
         ' note.

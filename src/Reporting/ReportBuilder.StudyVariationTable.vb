@@ -4,9 +4,9 @@ Partial Friend NotInheritable Class ReportBuilder
         ActiveCount = 0
         AutoReportModule.ApplyRulerJustifications(Rulers(8), Cursor)
         AutoReportModule.SetReportTitleOnly(Labels(2), 0, Cursor)
-        ' The two interval headings show 100 × (1 − Coefficient), so a Coefficient of 0.05 gives
+        ' The two interval headings show 100 × (1 − SignificanceLevel), so a SignificanceLevel of 0.05 gives
         ' 95.
-        AutoReportModule.Invoke("", 0, StringTable.ReadString(370220) & 100 * (1 - Coefficient) & StringTable.ReadString(29421), 0, Humidity, Alignment, StringTable.ReadString(370291) & 100 * (1 - Coefficient) & StringTable.ReadString(29421), 0, StringTable.ReadString(1111290), 0, StringTable.ReadString(830375), 0, Cursor)
+        AutoReportModule.Invoke("", 0, StringTable.ReadString(370220) & 100 * (1 - SignificanceLevel) & StringTable.ReadString(29421), 0, Humidity, ValuePrecision, StringTable.ReadString(370291) & 100 * (1 - SignificanceLevel) & StringTable.ReadString(29421), 0, StringTable.ReadString(1111290), 0, StringTable.ReadString(830375), 0, Cursor)
         AutoReportModule.Invoke(Labels(30), 0, Labels(10), 0, StringTable.ReadString(671639), 0, Labels(10), 0, StringTable.ReadString(834518), 0, StringTable.ReadString(1111430), 0, Cursor)
         ' Each row array is rebuilt so that no cell from the previous row carries over. Index 0 is
         ' never filled, and the cells start at 1.
@@ -21,7 +21,7 @@ Partial Friend NotInheritable Class ReportBuilder
         ' itself. With Loads(1) = 4 and LoadZ = 16, they print 50 and 25.
         _rowValues(5) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Loads(1) / LoadZ), Names(2))
         _rowValues(6) = ListSamples.FormatNumberValue(100 * Loads(1) / LoadZ, Names(2))
-        AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, Cursor, "", 0)
+        AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, Cursor, "", 0)
         _rowValues = New Object(6) {}
         _rowValues(1) = StringTable.ReadString(1111455)
         _rowValues(2) = ListSamples.FormatNumberValue(Math.Sqrt(Sigmas(2)) * Humidity, Names(1))
@@ -29,7 +29,7 @@ Partial Friend NotInheritable Class ReportBuilder
         _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Taus(2)) * Humidity, Names(1))
         _rowValues(5) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Loads(2) / LoadZ), Names(2))
         _rowValues(6) = ListSamples.FormatNumberValue(100 * Loads(2) / LoadZ, Names(2))
-        AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, Cursor, "", 0)
+        AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, Cursor, "", 0)
         _rowValues = New Object(6) {}
         _rowValues(1) = StringTable.ReadString(1111267)
         _rowValues(2) = ListSamples.FormatNumberValue(Math.Sqrt(Sigmas(3)) * Humidity, Names(1))
@@ -37,7 +37,7 @@ Partial Friend NotInheritable Class ReportBuilder
         _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Taus(3)) * Humidity, Names(1))
         _rowValues(5) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Loads(3) / LoadZ), Names(2))
         _rowValues(6) = ListSamples.FormatNumberValue(100 * Loads(3) / LoadZ, Names(2))
-        AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, Cursor, "", 0)
+        AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, Cursor, "", 0)
         _rowValues = New Object(7) {}
         _rowValues(1) = StringTable.ReadString(1111326)
         _rowValues(2) = ListSamples.FormatNumberValue(Humidity * Math.Sqrt(Pressure), Names(1))
@@ -47,7 +47,7 @@ Partial Friend NotInheritable Class ReportBuilder
         ' how the other rows use their middle column.
         _rowValues(5) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Density / LoadZ), Names(2))
         _rowValues(6) = ListSamples.FormatNumberValue(100 * Density / LoadZ, Names(2))
-        AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, _rowValues(7), Alignment, Cursor, "", 0)
+        AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, Cursor, "", 0)
         _rowValues = New Object(6) {}
         _rowValues(1) = StringTable.ReadString(1111357)
         _rowValues(2) = ListSamples.FormatNumberValue(Math.Sqrt(Sigmas(4)) * Humidity, Names(1))
@@ -55,7 +55,7 @@ Partial Friend NotInheritable Class ReportBuilder
         _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Taus(4)) * Humidity, Names(1))
         _rowValues(5) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Loads(4) / LoadZ), Names(2))
         _rowValues(6) = ListSamples.FormatNumberValue(100 * Loads(4) / LoadZ, Names(2))
-        AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, Cursor, "", 0)
+        AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, Cursor, "", 0)
         _rowValues = New Object(6) {}
         _rowValues(1) = StringTable.ReadString(1111384)
         _rowValues(2) = ListSamples.FormatNumberValue(Math.Sqrt(Rotation) * Humidity, Names(1))
@@ -63,7 +63,7 @@ Partial Friend NotInheritable Class ReportBuilder
         _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Displacement) * Humidity, Names(1))
         _rowValues(5) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Strain / LoadZ), Names(2))
         _rowValues(6) = ListSamples.FormatNumberValue(100 * Strain / LoadZ, Names(2))
-        AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, Cursor, "", 0)
+        AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, Cursor, "", 0)
         _rowValues = New Object(6) {}
         _rowValues(1) = StringTable.ReadString(1111399)
         _rowValues(2) = ListSamples.FormatNumberValue(Math.Sqrt(LoadY) * Humidity, Names(1))
@@ -73,7 +73,7 @@ Partial Friend NotInheritable Class ReportBuilder
         ' computed.
         _rowValues(5) = ListSamples.FormatNumberValue(100.0, Names(2))
         _rowValues(6) = ListSamples.FormatNumberValue(100.0, Names(2))
-        AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, Cursor, "", 0)
+        AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, Cursor, "", 0)
         ' The grade uses the same ratio that the Strain row prints, divided by 100. Each upper
         ' bound is exclusive, so with Strain = 0.09 and LoadZ = 1 the ratio is exactly 0.3 and
         ' falls to the last branch. A NaN ratio, such as one from a negative Strain, fails every

@@ -11,9 +11,9 @@ Namespace Reporting
             ActiveCount = 0
             AutoReportModule.ApplyRulerJustifications(Rulers(8), Cursor)
             AutoReportModule.SetReportTitleOnly(Labels(6), 0, Cursor)
-            ' 100 * (1 - Coefficient) is concatenated into both header captions, e.g. Coefficient
+            ' 100 * (1 - SignificanceLevel) is concatenated into both header captions, e.g. SignificanceLevel
             ' 0.05 prints "95".
-            AutoReportModule.Invoke("", 0, StringTable.ReadString(370220) & 100 * (1 - Coefficient) & StringTable.ReadString(29421), 0, Humidity, Alignment, StringTable.ReadString(370291) & 100 * (1 - Coefficient) & StringTable.ReadString(29421), 0, StringTable.ReadString(830375), 0, "", 0, Cursor)
+            AutoReportModule.Invoke("", 0, StringTable.ReadString(370220) & 100 * (1 - SignificanceLevel) & StringTable.ReadString(29421), 0, Humidity, ValuePrecision, StringTable.ReadString(370291) & 100 * (1 - SignificanceLevel) & StringTable.ReadString(29421), 0, StringTable.ReadString(830375), 0, "", 0, Cursor)
             AutoReportModule.Invoke(Labels(30), 0, Labels(10), 0, StringTable.ReadString(671639), 0, Labels(10), 0, StringTable.ReadString(877146), 0, "", 0, Cursor)
 
             ' ReDim without Preserve resets every slot to Nothing, so values from the previous row
@@ -29,7 +29,7 @@ Namespace Reporting
             ' Percent column: Humidity * 100 * sqrt(variance) / Diameter, e.g. 6 * 100 * 0.2 / 12
             ' = 10. It is formatted with Names(2), while the spread columns use Names(1).
             _rowValues(5) = ListSamples.FormatNumberValue(Humidity * 100 * Math.Sqrt(Loads(1)) / Diameter, Names(2))
-            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, Cursor, "", 0)
+            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, Cursor, "", 0)
 
             ReDim _rowValues(6)
             _rowValues(1) = StringTable.ReadString(1111455)
@@ -37,7 +37,7 @@ Namespace Reporting
             _rowValues(3) = ListSamples.FormatNumberValue(Math.Sqrt(Loads(2)) * Humidity, Names(1))
             _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Taus(2)) * Humidity, Names(1))
             _rowValues(5) = ListSamples.FormatNumberValue(Humidity * 100 * Math.Sqrt(Loads(2)) / Diameter, Names(2))
-            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, Cursor, "", 0)
+            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, Cursor, "", 0)
 
             ReDim _rowValues(6)
             _rowValues(1) = StringTable.ReadString(1111267)
@@ -45,7 +45,7 @@ Namespace Reporting
             _rowValues(3) = ListSamples.FormatNumberValue(Math.Sqrt(Loads(3)) * Humidity, Names(1))
             _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Taus(3)) * Humidity, Names(1))
             _rowValues(5) = ListSamples.FormatNumberValue(Humidity * 100 * Math.Sqrt(Loads(3)) / Diameter, Names(2))
-            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, Cursor, "", 0)
+            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, Cursor, "", 0)
 
             ' This row has one more slot than the others, and both slots 6 and 7 are passed to
             ' AppendValues empty. Its values come from scalar fields rather than the indexed
@@ -56,7 +56,7 @@ Namespace Reporting
             _rowValues(3) = ListSamples.FormatNumberValue(Humidity * Math.Sqrt(Density), Names(1))
             _rowValues(4) = ListSamples.FormatNumberValue(Humidity * Math.Sqrt(Stress), Names(1))
             _rowValues(5) = ListSamples.FormatNumberValue(Humidity * 100 * Math.Sqrt(Density) / Diameter, Names(2))
-            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, _rowValues(7), Alignment, Cursor, "", 0)
+            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, Cursor, "", 0)
 
             ReDim _rowValues(6)
             _rowValues(1) = StringTable.ReadString(1111357)
@@ -64,7 +64,7 @@ Namespace Reporting
             _rowValues(3) = ListSamples.FormatNumberValue(Math.Sqrt(Loads(4)) * Humidity, Names(1))
             _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Taus(4)) * Humidity, Names(1))
             _rowValues(5) = ListSamples.FormatNumberValue(Humidity * 100 * Math.Sqrt(Loads(4)) / Diameter, Names(2))
-            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, Cursor, "", 0)
+            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, Cursor, "", 0)
 
             ReDim _rowValues(6)
             _rowValues(1) = StringTable.ReadString(1111384)
@@ -75,7 +75,7 @@ Namespace Reporting
             ' before the threshold checks.
             Depth = Humidity * 100 * Math.Sqrt(Strain) / Diameter
             _rowValues(5) = ListSamples.FormatNumberValue(Depth, Names(2))
-            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, Cursor, "", 0)
+            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, Cursor, "", 0)
 
             ReDim _rowValues(6)
             _rowValues(1) = StringTable.ReadString(1111399)
@@ -83,7 +83,7 @@ Namespace Reporting
             _rowValues(3) = ListSamples.FormatNumberValue(Math.Sqrt(LoadZ) * Humidity, Names(1))
             _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(LoadX) * Humidity, Names(1))
             _rowValues(5) = ListSamples.FormatNumberValue(Humidity * 100 * Math.Sqrt(LoadZ) / Diameter, Names(2))
-            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, Cursor, "", 0)
+            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, Cursor, "", 0)
 
             ' The row buffer is reused for the summary values, overwriting slots 1 to 3 of the
             ' last component row.
@@ -92,9 +92,9 @@ Namespace Reporting
             _rowValues(3) = Diameter
             AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(1111472), 0, Cursor, 0)
             AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(295317), 0, Cursor, 0)
-            AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(1111535), 0, _rowValues(1), Alignment, Cursor, 0)
-            AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(1111568), 0, _rowValues(2), Alignment, Cursor, 0)
-            AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(877146), 0, _rowValues(3), Alignment, Cursor, 0)
+            AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(1111535), 0, _rowValues(1), ValuePrecision, Cursor, 0)
+            AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(1111568), 0, _rowValues(2), ValuePrecision, Cursor, 0)
+            AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(877146), 0, _rowValues(3), ValuePrecision, Cursor, 0)
             AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(295317), 0, Cursor, 0)
 
             ' Bounds are exclusive, so exactly 10 falls in the second band. If Strain is negative,

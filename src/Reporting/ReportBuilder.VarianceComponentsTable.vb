@@ -14,15 +14,15 @@ Namespace Reporting
             AutoReportModule.ApplyRulerJustifications(Rulers(5), Cursor)
             AutoReportModule.SetReportTitleOnly(StringTable.ReadString(872165), 0, Cursor)
             If Elevation = 0 Then
-                ' Both limit headers carry the confidence percentage, so a Coefficient of 0.05
+                ' Both limit headers carry the confidence percentage, so a SignificanceLevel of 0.05
                 ' prints 95.
-                AutoReportModule.Invoke("", 0, "", 0, "", 0, "", 0, StringTable.ReadString(370220) & CStr(100 * (1 - Coefficient)) & StringTable.ReadString(29421), 0, StringTable.ReadString(370291) & CStr(100 * (1 - Coefficient)) & StringTable.ReadString(29421), 0, "", 0, Cursor)
+                AutoReportModule.Invoke("", 0, "", 0, "", 0, "", 0, StringTable.ReadString(370220) & CStr(100 * (1 - SignificanceLevel)) & StringTable.ReadString(29421), 0, StringTable.ReadString(370291) & CStr(100 * (1 - SignificanceLevel)) & StringTable.ReadString(29421), 0, "", 0, Cursor)
                 AutoReportModule.Invoke("", 0, "", 0, StringTable.ReadString(1111290), 0, StringTable.ReadString(130270), 0, StringTable.ReadString(872413), 0, StringTable.ReadString(872413), 0, StringTable.ReadString(1111290), 0, Cursor)
                 AutoReportModule.Invoke(Labels(30), 0, StringTable.ReadString(423052), 0, StringTable.ReadString(423052), 0, StringTable.ReadString(837615), 0, StringTable.ReadString(1111305), 0, StringTable.ReadString(1111305), 0, StringTable.ReadString(671639), 0, Cursor)
             Else
                 ' Humidity fills the fifth header cell and also multiplies column 5 in the rows
                 ' below. The seventh cell stays blank because those rows leave column 7 unset.
-                AutoReportModule.Invoke("", 0, "", 0, StringTable.ReadString(1111290), 0, StringTable.ReadString(130270), 0, Humidity, Alignment, StringTable.ReadString(1111290), 0, "", 0, Cursor)
+                AutoReportModule.Invoke("", 0, "", 0, StringTable.ReadString(1111290), 0, StringTable.ReadString(130270), 0, Humidity, ValuePrecision, StringTable.ReadString(1111290), 0, "", 0, Cursor)
                 AutoReportModule.Invoke(Labels(30), 0, StringTable.ReadString(423052), 0, StringTable.ReadString(423052), 0, StringTable.ReadString(837615), 0, StringTable.ReadString(671639), 0, StringTable.ReadString(671639), 0, "", 0, Cursor)
             End If
             ' Slots 1 to 7 are the table columns and slot 0 is never used. Each row gets a new
@@ -60,7 +60,7 @@ Namespace Reporting
                 _rowValues(6) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Stresses(1) / Stresses(3)), Names(2))
                 _rowValues(3) = ListSamples.FormatNumberValue(100 * Stresses(1) / Stresses(3), Names(2))
             End If
-            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, _rowValues(7), Alignment, Cursor, "", 0)
+            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, Cursor, "", 0)
             If Elevation = 0 Then
                 _rowValues = New Object(7) {}
                 _rowValues(1) = BaseTitle
@@ -70,7 +70,7 @@ Namespace Reporting
                 _rowValues(6) = ListSamples.FormatNumberValue(Math.Sqrt(Taus(2)), Names(1))
                 _rowValues(7) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Loads(2) / LoadZ), Names(2))
                 _rowValues(3) = ListSamples.FormatNumberValue(100 * Loads(2) / LoadZ, Names(2))
-                AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, _rowValues(7), Alignment, Cursor, "", 0)
+                AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, Cursor, "", 0)
             End If
             If Elevation = 0 Then
                 _rowValues = New Object(7) {}
@@ -81,7 +81,7 @@ Namespace Reporting
                 _rowValues(6) = ListSamples.FormatNumberValue(Math.Sqrt(Taus(3)), Names(1))
                 _rowValues(7) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Loads(3) / LoadZ), Names(2))
                 _rowValues(3) = ListSamples.FormatNumberValue(100 * Loads(3) / LoadZ, Names(2))
-                AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, _rowValues(7), Alignment, Cursor, "", 0)
+                AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, Cursor, "", 0)
             End If
             If Elevation = 0 Then
                 _rowValues = New Object(7) {}
@@ -92,7 +92,7 @@ Namespace Reporting
                 _rowValues(6) = ListSamples.FormatNumberValue(Math.Sqrt(Stress), Names(1))
                 _rowValues(7) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Density / LoadZ), Names(2))
                 _rowValues(3) = ListSamples.FormatNumberValue(100 * Density / LoadZ, Names(2))
-                AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, _rowValues(7), Alignment, Cursor, "", 0)
+                AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, Cursor, "", 0)
             End If
             _rowValues = New Object(7) {}
             _rowValues(1) = StringTable.ReadString(1111357)
@@ -110,7 +110,7 @@ Namespace Reporting
                 _rowValues(6) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Stresses(2) / Stresses(3)), Names(2))
                 _rowValues(3) = ListSamples.FormatNumberValue(100 * Stresses(2) / Stresses(3), Names(2))
             End If
-            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, _rowValues(7), Alignment, Cursor, "", 0)
+            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, Cursor, "", 0)
             _rowValues = New Object(7) {}
             _rowValues(1) = StringTable.ReadString(1111384)
             If Elevation <> 0 Then
@@ -127,7 +127,7 @@ Namespace Reporting
                 _rowValues(7) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Strain / LoadZ), Names(2))
                 _rowValues(3) = ListSamples.FormatNumberValue(100 * Strain / LoadZ, Names(2))
             End If
-            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, _rowValues(7), Alignment, Cursor, "", 0)
+            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, Cursor, "", 0)
             _rowValues = New Object(7) {}
             _rowValues(1) = StringTable.ReadString(1111399)
             If Elevation = 0 Then
@@ -147,7 +147,7 @@ Namespace Reporting
                 _rowValues(6) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Stresses(3) / Stresses(3)), Names(2))
                 _rowValues(3) = ListSamples.FormatNumberValue(100 * Stresses(3) / Stresses(3), Names(2))
             End If
-            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), Alignment, _rowValues(3), Alignment, _rowValues(4), Alignment, _rowValues(5), Alignment, _rowValues(6), Alignment, _rowValues(7), Alignment, Cursor, "", 0)
+            AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, Cursor, "", 0)
             ' This is applied after the last row is appended, so the layout covers the whole
             ' table.
             AutoReportModule.ApplyKeepTogetherLayout(Cursor, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)

@@ -69,7 +69,7 @@ Partial Friend NotInheritable Class ReportBuilder
     Private TotalCount As Integer
     Private Category As String
     Private Position As Integer
-    Private Cursor2 As Integer
+    Private CurrentTermLength As Integer
     Private HeaderRows As Integer
     Private Limit As Integer
     Private LetterIndex As Integer
@@ -150,23 +150,23 @@ Partial Friend NotInheritable Class ReportBuilder
     Private Bucket As Integer
     Private [Set] As Integer
     Private Identifier As String
-    Private Coefficient As Double
+    Private SignificanceLevel As Double
     Private Quantity As Integer
     Private Multiplicity As Integer
     Private SampleCount As Integer
     Private InnerIndex As Integer
     Private Sign As Integer
-    Private Alignment As Integer
-    Private Signal As Integer
-    Private Quota As Integer
-    Private Budget As Integer
-    Private Ceiling As Integer
-    Private Floor As Integer
-    Private Backlog As Integer
-    Private Delay As Integer
-    Private Timeout As Integer
-    Private Retries As Integer
-    Private Attempts As Integer
+    Private ValuePrecision As Integer
+    Private ShowFittedMeansTable As Integer
+    Private ShowRatioRows As Integer
+    Private ShowToleranceTable As Integer
+    Private ShowStudyVariation As Integer
+    Private ShowVarianceComponents As Integer
+    Private ShowAnovaTable As Integer
+    Private ShowBoxPlotData As Integer
+    Private ShowFactorBoxPlots As Integer
+    Private ShowModelBoxPlots As Integer
+    Private ShowFactorRows As Integer
     Private Prefix As String
     Private Digits As Integer
     Private Mnemonic As String
