@@ -73,18 +73,18 @@ Partial Friend NotInheritable Class ReportBuilder
 				End If
 				_rowValues = New Object(7) {}
 				TermDf = Counts(Hits)
-				Azimuth = 1
+				WriteRow = 1
 
 				Select Case Hits
 					Case 1
-						_rowValues(1) = Mnemonic
+						_rowValues(1) = FirstFactorName
 					Case 2
-						' Rows 2 and 3 are still computed when Elevation is nonzero, but they are
+						' Rows 2 and 3 are still computed when OmitSecondFactor is nonzero, but they are
 						' not written.
-						If Elevation <> 0 Then Azimuth = 0
-						_rowValues(1) = BaseTitle
+						If OmitSecondFactor <> 0 Then WriteRow = 0
+						_rowValues(1) = SecondFactorName
 					Case 3
-						If Elevation <> 0 Then Azimuth = 0
+						If OmitSecondFactor <> 0 Then WriteRow = 0
 						_rowValues(1) = StringTable.ReadString(1111267)
 				End Select
 
@@ -95,10 +95,10 @@ Partial Friend NotInheritable Class ReportBuilder
 					TermMeanSquare = Intervals(Hits) / TermDf
 					_rowValues(4) = TermMeanSquare
 					If GroupKeys(Hits) > 0 Then
-						' If the term's key equals Bucket, the residual mean square and
+						' If the term's key equals ErrorTermIndex, the residual mean square and
 						' Config.Width form the denominator. Otherwise another term's mean square
 						' and degrees of freedom are used.
-						If GroupKeys(Hits) = Bucket Then
+						If GroupKeys(Hits) = ErrorTermIndex Then
 							DenominatorMeanSquare = ErrorMeanSquare
 							DenominatorDf = Config.Width
 							If DenominatorDf = 0 Then
@@ -135,7 +135,7 @@ Partial Friend NotInheritable Class ReportBuilder
 					End If
 				End If
 
-				If Azimuth <> 0 Then
+				If WriteRow <> 0 Then
 					AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), 0, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, Cursor, "", 0)
 				End If
 			End If

@@ -94,12 +94,12 @@ Partial Friend NotInheritable Class ReportBuilder
                         TotalCount = Asc(Mid(FactorStrings(FactorIndex, 0), InnerIndex, 1)) - 64
                         Select Case FactorStrings(FactorIndex, 0)
                             Case StringTable.ReadString(2962), StringTable.ReadString(1056091)
-                                Category = Mnemonic
+                                Category = FirstFactorName
                             Case StringTable.ReadString(2942)
-                                If Elevation <> 0 Then
+                                If OmitSecondFactor <> 0 Then
                                     Category = StringTable.ReadString(680633)
                                 Else
-                                    Category = BaseTitle
+                                    Category = SecondFactorName
                                 End If
                         End Select
 
@@ -145,7 +145,7 @@ Partial Friend NotInheritable Class ReportBuilder
                             , sInStruct, Axial, Descriptions _
                             , _panelObjects(Anchor).V(0), _panelObjects(Pivot).V(0), _panel, True)
 
-                    ElseIf Elevation = 0 Then
+                    ElseIf OmitSecondFactor = 0 Then
                         ' Index of the second factor's letter, e.g. "AB" gives 2.
                         ItemCount = Asc(Mid(FactorStrings(FactorIndex, 0), 2, 1)) - 64
                         Anchor = 33
@@ -166,7 +166,7 @@ Partial Friend NotInheritable Class ReportBuilder
                         ' to average
 
 
-                        Material = BaseTitle
+                        Material = SecondFactorName
                         'loop through all rows in the database where the Factor A is equal to Varfirst(ColumnIndex2))
                         For ColumnIndex2 = 1 To Position
                             PatternTables.ComputeLinearSum(Config.ColumnIndex, Codes, Levels, _sourceIndex)

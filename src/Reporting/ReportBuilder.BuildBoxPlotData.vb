@@ -35,7 +35,7 @@ Partial Friend NotInheritable Class ReportBuilder
 			Category = ProcDataHelpers.GetVarDisplayName(FactorTypes(1), LabelSeed, 0)
 			LastRow = Dimensions(2)
 			BaseSize = SampleCount * (Dimensions(2))
-			If Ductility = 0 And Elevation = 0 Then
+			If Ductility = 0 And OmitSecondFactor = 0 Then
 				Anchor = 43
 				Pivot = 44
 				Dim Y(BaseSize) As Double
@@ -49,7 +49,7 @@ Partial Friend NotInheritable Class ReportBuilder
 				For RowIndex = 1 To Dimensions(2)
 					ColLabels(RowIndex) = _labelMatrix(2, RowIndex)
 				Next RowIndex
-				Material = BaseTitle
+				Material = SecondFactorName
 				ValidCount = 0
 				For CurrentColumn = 1 To SampleCount
 					Codes(1) = PatternTables.ComputeGroupStatistic(Items(CurrentColumn), Dimensions(1), 1, FactorTypes(1).Var.DataType, Grid2)
@@ -89,7 +89,7 @@ Partial Friend NotInheritable Class ReportBuilder
 					Next InnerIndex
 				Next CurrentColumn
 				Dim SeriesTitle As String
-				If Elevation = 1 Then
+				If OmitSecondFactor = 1 Then
 					SeriesTitle = StringTable.ReadString(1110834) & Caption2
 				Else
 					SeriesTitle = StringTable.ReadString(1110861) & _labelMatrix(2, Ductility)

@@ -32,12 +32,12 @@ Partial Friend NotInheritable Class ReportBuilder
         Ranks = New Integer(0) {} : Call SpecParser.ParseIndexList(1, _panelObjects(1).V(0), GlobalSettings.FirstRowIndex, RequestedFactorCount, Ranks, False, "")
 
         Call CellClassifier.AddFactorVariable(Reductions, 6, 0, Priority, _panelObjects)
-        Elevation = 0
-        ' Elevation becomes 1 only when slot 6 is empty and exactly one factor is chosen. A slot-6
-        ' variable combined with several factors is rejected. Elevation = 0 enables the reports at
+        OmitSecondFactor = 0
+        ' OmitSecondFactor becomes 1 only when slot 6 is empty and exactly one factor is chosen. A slot-6
+        ' variable combined with several factors is rejected. OmitSecondFactor = 0 enables the reports at
         ' 101.
         If Priority = 0 Then
-            If RequestedFactorCount = 1 Then Elevation = 1
+            If RequestedFactorCount = 1 Then OmitSecondFactor = 1
         ElseIf RequestedFactorCount > 1 Then
             Source = StringTable.ReadString(1110448) : GoTo ErrorDescription
         End If
@@ -46,7 +46,7 @@ Partial Friend NotInheritable Class ReportBuilder
 
         ' The single-line If splits at Else. With exactly one factor, both titles come from
         ' variable names. Otherwise they come from a fixed label and the panel text.
-        If RequestedFactorCount = 1 Then Keyword = ProcDataHelpers.GetVarDisplayName(Factors(1), LabelSeed, 0) : BaseTitle = ProcDataHelpers.GetVarDisplayName(Reductions(1), LabelSeed, 0) Else Keyword = StringTable.ReadString(1110614) : BaseTitle = Text
+        If RequestedFactorCount = 1 Then Keyword = ProcDataHelpers.GetVarDisplayName(Factors(1), LabelSeed, 0) : SecondFactorName = ProcDataHelpers.GetVarDisplayName(Reductions(1), LabelSeed, 0) Else Keyword = StringTable.ReadString(1110614) : SecondFactorName = Text
         Gain = 0 : GlobalSettings.CurrentSheetFormat.ExtraRows = 100
         Call ChartHelpers.PollForCancel() : Call AutoReportModule.ResetDocumentState(Cursor)
         Bias = 1
@@ -56,7 +56,7 @@ Partial Friend NotInheritable Class ReportBuilder
         ' In a single-line If, everything after Else belongs to the Else branch. So when slot 2
         ' has no variable, the code stops with Labels(111). Otherwise FactorTypes(2) takes
         ' Reductions(1) only when slot 6 supplied a variable.
-        Call CellClassifier.AddFactorVariable(FactorTypes, 2, 0, Config.FactorCount, _panelObjects) : If Config.FactorCount < 1 Then Source = Labels(111) : GoTo ErrorDescription Else FactorTypes(1).Fixed = 1 : Mnemonic = ProcDataHelpers.GetVarDisplayName(FactorTypes(1), LabelSeed, 0) : If Priority > 0 Then FactorTypes(2) = Reductions(1)
+        Call CellClassifier.AddFactorVariable(FactorTypes, 2, 0, Config.FactorCount, _panelObjects) : If Config.FactorCount < 1 Then Source = Labels(111) : GoTo ErrorDescription Else FactorTypes(1).Fixed = 1 : FirstFactorName = ProcDataHelpers.GetVarDisplayName(FactorTypes(1), LabelSeed, 0) : If Priority > 0 Then FactorTypes(2) = Reductions(1)
         ' Two terms and two factors are always used, whatever count was found above.
         Config.TermCount = 2 : Config.FactorCount = 2
         Digits = 0 : Prefix = StringTable.ReadString(639277)
@@ -93,13 +93,13 @@ Partial Friend NotInheritable Class ReportBuilder
         SignificanceLevel = 1 - SpecialFunctions.ToDouble2(_panelObjects(7).V(0)) / 100
         Identifier = Format(SignificanceLevel, StringTable.ReadString(1110637))
         FactorTypes(2).Fixed = 1 : [Set] = 3 : ReDim Groups([Set]) : FactorTypes([Set]).Fixed = -1 : Groups(1) = [Set]
-        PatternTables.BuildTables(Config.FactorCount, [Set], Config.RowCount, Bucket, Indexes, FactorStrings, Groups, Counts, FactorTypes)
+        PatternTables.BuildTables(Config.FactorCount, [Set], Config.RowCount, ErrorTermIndex, Indexes, FactorStrings, Groups, Counts, FactorTypes)
         ' After every occurrence of the table string is removed and the rest is upper-cased, a
         ' Prefix that sorts at or before that string is rejected with Labels(69).
         [Class] = 0 : Call ListSamples.RemoveAllOccurrences(Prefix, StringTable.ReadString(50523)) : Prefix = UCase(Prefix) : FactorLength = Len(Prefix) : If Prefix <= StringTable.ReadString(50523) Then Source = Labels(69) : GoTo ErrorDescription
-        ReDim Sizes(Bucket) : For Hits = 1 To Bucket : Sizes(Hits) = 1 : Next Hits : [Class] = Bucket : [Alias] = "" : Designation = "" : Call ChartHelpers.PollForCancel()
+        ReDim Sizes(ErrorTermIndex) : For Hits = 1 To ErrorTermIndex : Sizes(Hits) = 1 : Next Hits : [Class] = ErrorTermIndex : [Alias] = "" : Designation = "" : Call ChartHelpers.PollForCancel()
         ' InitializeReport and Calculate report failures by setting Source.
-        Call PatternTables.BuildNames(Config, FactorTypes, Bucket, [Set], Sizes, FactorStrings, Headers, Orders, Indexes) : Call InitializeReport() : If Len(Source) > 0 Then GoTo ErrorDescription
+        Call PatternTables.BuildNames(Config, FactorTypes, ErrorTermIndex, [Set], Sizes, FactorStrings, Headers, Orders, Indexes) : Call InitializeReport() : If Len(Source) > 0 Then GoTo ErrorDescription
         Call ChartHelpers.PollForCancel() : Call FillNotes() : Call ChartHelpers.PollForCancel() : Call Calculate() : If Len(Source) > 0 Then GoTo ErrorDescription
         Call ChartHelpers.PollForCancel()
         ' The reports are written only when Calculate produced results. The settings report at 111
@@ -119,7 +119,7 @@ Partial Friend NotInheritable Class ReportBuilder
             Call ChartHelpers.PollForCancel() : If ShowFactorRows Then Call WriteFactorRows()
             If ShowAnovaTable Then Call BuildReport6()
             If ShowVarianceComponents Then Call BuildReport()
-            If Elevation = 0 Then
+            If OmitSecondFactor = 0 Then
                 If ShowStudyVariation Then Call BuildReport3()
                 Call ChartHelpers.PollForCancel() : If ShowToleranceTable Then Call BuildReport5()
                 If ShowRatioRows Then Call BuildReport2()

@@ -10,10 +10,10 @@ Namespace Reporting
             StyleMapper.AppendLine(_panel.RichTextBox_Notes, StringTable.ReadString(920637))
             'PROCEDURE FOR STEPWISE SELECTION OF BEST MODEL
             Shearing = 0
-            ' The Bucket slot holds the error term. It is never coded as columns, but its flag is
-            ' set, and Counts(Bucket) later becomes the error degrees of freedom.
-            ReDim Flags(Bucket)
-            ReDim Coefficients(Bucket)
+            ' The ErrorTermIndex slot holds the error term. It is never coded as columns, but its flag is
+            ' set, and Counts(ErrorTermIndex) later becomes the error degrees of freedom.
+            ReDim Flags(ErrorTermIndex)
+            ReDim Coefficients(ErrorTermIndex)
             For FactorIndex = 1 To Config.FactorCount
                 ' Flags keeps the size from before exclusion, so a term dropped on the next lines
                 ' still takes its columns from the error degrees of freedom.
@@ -27,8 +27,8 @@ Namespace Reporting
                 End If
             Next
             ChartHelpers.PollForCancel()
-            Sizes(Bucket) = 0
-            Flags(Bucket) = 1
+            Sizes(ErrorTermIndex) = 0
+            Flags(ErrorTermIndex) = 1
             ' One column per kept term column, plus a final column for the response. For example,
             ' terms of 2 and 1 columns give 4.
             InitialIndex = 1 + Shearing
@@ -206,7 +206,7 @@ Namespace Reporting
             ' The fully pivoted matrix is kept in Covariance as the starting point for each
             ' per-term pass.
             MatrixPrintHelpers.CopyRowsThresholded(1, Anchors, 1, Holes, Hessian, Covariance, 1)
-            ReDim Intervals(Bucket)
+            ReDim Intervals(ErrorTermIndex)
             Intervals([Class]) = Hessian(Braces, Hangers)
             Faces = 0
             Segments = 0
@@ -246,26 +246,26 @@ Namespace Reporting
             TotalSS = Jacobian(Braces, Hangers)
             ' Error df = rows - 1 - all term columns, counting excluded terms too. For example, 20
             ' rows with terms of 2, 1 and 2 columns give 14.
-            Counts(Bucket) = Config.RowCount - 1
+            Counts(ErrorTermIndex) = Config.RowCount - 1
             For FactorIndex = 1 To Config.FactorCount
                 If Flags(FactorIndex) > 0 Then
-                    Counts(Bucket) = Counts(Bucket) - Counts(FactorIndex)
+                    Counts(ErrorTermIndex) = Counts(ErrorTermIndex) - Counts(FactorIndex)
                 End If
             Next
             ChartHelpers.PollForCancel()
-            If Intervals(Bucket) < 0.0# Then
-                Intervals(Bucket) = 0.0#
+            If Intervals(ErrorTermIndex) < 0.0# Then
+                Intervals(ErrorTermIndex) = 0.0#
             End If
             ' A term with zero df reports no sum of squares. Negative df, including the error df,
             ' are clamped to zero.
-            For FactorIndex = 1 To Bucket
+            For FactorIndex = 1 To ErrorTermIndex
                 If Counts(FactorIndex) = 0 Then
                     Intervals(FactorIndex) = 0.0#
                 ElseIf Counts(FactorIndex) < 0 Then
                     Counts(FactorIndex) = 0
                 End If
             Next
-            Config.ErrorDF = Counts(Bucket)
+            Config.ErrorDF = Counts(ErrorTermIndex)
             ErrorSS = Covariance(Braces, Hangers)
             Dimensions(3) = Stiffeners
             ReDim Loads(4)

@@ -41,7 +41,7 @@ Partial Friend NotInheritable Class ReportBuilder
 			Next CurrentColumn
 		End If
 
-		' Pass 0 draws the plot by both factors, and only when Elevation is 0. Each later pass
+		' Pass 0 draws the plot by both factors, and only when OmitSecondFactor is 0. Each later pass
 		' draws the first factor within one level of the second.
 		For Ductility = 0 To LastFactorIndex
 			Caption2 = StringTable.ReadString(58383)
@@ -49,7 +49,7 @@ Partial Friend NotInheritable Class ReportBuilder
 			LastRow = Dimensions(2)
 			BaseSize = SampleCount * Dimensions(2)
 
-			If (Ductility = 0 And Elevation = 0) Then
+			If (Ductility = 0 And OmitSecondFactor = 0) Then
 				Anchor = 53
 				Pivot = 54
 				' These arrays are filled from index 1, and ValidCount never exceeds BaseSize. For
@@ -66,7 +66,7 @@ Partial Friend NotInheritable Class ReportBuilder
 					columnLabels(RowIndex) = _labelMatrix(2, RowIndex)
 				Next RowIndex
 
-				Material = BaseTitle
+				Material = SecondFactorName
 				ValidCount = 0
 				For CurrentColumn = 1 To SampleCount
 					Codes(1) = PatternTables.ComputeGroupStatistic(Items(CurrentColumn), Dimensions(1), 1, FactorTypes(1).Var.DataType, Grid2)
@@ -117,8 +117,8 @@ Partial Friend NotInheritable Class ReportBuilder
 				Next CurrentColumn
 
 				Dim title As String
-				' When Elevation is 1, the title uses Keyword instead of the level label.
-				If Elevation = 1 Then
+				' When OmitSecondFactor is 1, the title uses Keyword instead of the level label.
+				If OmitSecondFactor = 1 Then
 					title = StringTable.ReadString(1101355) & Keyword
 				Else
 					title = StringTable.ReadString(1110972) & _labelMatrix(2, Ductility)

@@ -3,10 +3,10 @@ Namespace Reporting
         Private Sub WriteFactorRows()
             ActiveCount = 0
 
-            For Hits = 1 To Bucket
-                ' The last bucket is always written, even when its flag is not 1, so the headers
-                ' below are always emitted when Bucket is at least 1.
-                If Flags(Hits) = 1 Or Hits = Bucket Then
+            For Hits = 1 To ErrorTermIndex
+                ' The error term is always written, even when its flag is not 1, so the headers
+                ' below are always emitted when ErrorTermIndex is at least 1.
+                If Flags(Hits) = 1 Or Hits = ErrorTermIndex Then
                     ActiveCount = ActiveCount + 1
                     ' Headers are written once, just before the first active row.
                     If ActiveCount = 1 Then
@@ -20,23 +20,23 @@ Namespace Reporting
                     ' The array is re-created for every row, so the Sigma and Tau cells stay empty
                     ' unless both values are nonzero.
                     ReDim _rowValues(6)
-                    Azimuth = 1
+                    WriteRow = 1
                     Select Case Hits
                         Case 1
-                            _rowValues(1) = Mnemonic + StringTable.ReadString(1111009)
-                            If Elevation <> 0 Then
+                            _rowValues(1) = FirstFactorName + StringTable.ReadString(1111009)
+                            If OmitSecondFactor <> 0 Then
                                 _rowValues(3) = StringTable.ReadString(1111018) + CStr(Dimensions(2) * Dimensions(3)) + StringTable.ReadString(935506)
                             Else
                                 _rowValues(3) = StringTable.ReadString(1111018) + CStr(Dimensions(3)) + StringTable.ReadString(1111023) + CStr(Dimensions(2) * Dimensions(3)) + StringTable.ReadString(935506)
                             End If
                         Case 2
-                            ' A nonzero Elevation suppresses this row, but it still counts toward
+                            ' A nonzero OmitSecondFactor suppresses this row, but it still counts toward
                             ' ActiveCount.
-                            If Elevation <> 0 Then Azimuth = 0
-                            _rowValues(1) = BaseTitle + StringTable.ReadString(1111034)
+                            If OmitSecondFactor <> 0 Then WriteRow = 0
+                            _rowValues(1) = SecondFactorName + StringTable.ReadString(1111034)
                             _rowValues(3) = StringTable.ReadString(1111018) + CStr(Dimensions(3)) + StringTable.ReadString(1111023) + CStr(Dimensions(1) * Dimensions(3)) + StringTable.ReadString(1111043)
                         Case 3
-                            If Elevation <> 0 Then Azimuth = 0
+                            If OmitSecondFactor <> 0 Then WriteRow = 0
                             _rowValues(1) = StringTable.ReadString(1111050)
                             _rowValues(3) = StringTable.ReadString(1111018) + CStr(Dimensions(3)) + StringTable.ReadString(1111083)
                         Case Else
@@ -45,7 +45,7 @@ Namespace Reporting
                     End Select
                     _rowValues(2) = Counts(Hits)
                     _rowValues(4) = Loads(Hits)
-                    If Azimuth <> 0 Then
+                    If WriteRow <> 0 Then
                         If Sigmas(Hits) <> 0 And Taus(Hits) <> 0 Then
                             _rowValues(5) = Sigmas(Hits)
                             _rowValues(6) = Taus(Hits)
@@ -103,13 +103,13 @@ Namespace Reporting
                             Caption = ""
                             For InnerIndex = 1 To Config.TermLength
                                 ' Factor letters map to indices by their distance from "@", so "A"
-                                ' is 1 and "C" is 3. Index 2 takes BaseTitle instead of a
+                                ' is 1 and "C" is 3. Index 2 takes SecondFactorName instead of a
                                 ' looked-up variable name.
                                 TotalCount = Asc(Mid(FactorStrings(FactorIndex, 0), InnerIndex, 1)) - Asc("@")
                                 If TotalCount <> 2 Then
                                     Caption = Caption + ProcDataHelpers.GetVarDisplayName(FactorTypes(TotalCount), LabelSeed, 0)
                                 Else
-                                    Caption = Caption + BaseTitle
+                                    Caption = Caption + SecondFactorName
                                 End If
                                 If InnerIndex < Config.TermLength Then
                                     Caption = Caption + StringTable.ReadString(37484)

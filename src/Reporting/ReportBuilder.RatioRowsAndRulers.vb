@@ -16,11 +16,11 @@ Partial Friend NotInheritable Class ReportBuilder
         _rowValues(3) = Dimensions(1) * Dimensions(2) * Dimensions(3)
         AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, Cursor, "", 0)
         ReDim _rowValues(2)
-        _rowValues(1) = Mnemonic
+        _rowValues(1) = FirstFactorName
         _rowValues(2) = Dimensions(1)
         AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, Cursor, "", 0)
         ReDim _rowValues(2)
-        _rowValues(1) = BaseTitle
+        _rowValues(1) = SecondFactorName
         _rowValues(2) = Dimensions(2)
         AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, Cursor, "", 0)
         ReDim _rowValues(2)
@@ -40,7 +40,7 @@ Partial Friend NotInheritable Class ReportBuilder
             Next Hits
             AutoReportModule.AddBottomInfo1Parts(footnote, 0, Cursor, 3)
         End If
-        If Elevation <> 0 Then AutoReportModule.AddBottomInfo2Parts(StringTable.ReadString(1111680), 0, Cursor, 3)
+        If OmitSecondFactor <> 0 Then AutoReportModule.AddBottomInfo2Parts(StringTable.ReadString(1111680), 0, Cursor, 3)
 
         AutoReportModule.ApplyKeepTogetherLayout(Cursor, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
     End Sub

@@ -11,7 +11,7 @@ Partial Friend NotInheritable Class ReportBuilder
         ' Each row array is rebuilt so that no cell from the previous row carries over. Index 0 is
         ' never filled, and the cells start at 1.
         _rowValues = New Object(6) {}
-        _rowValues(1) = Mnemonic
+        _rowValues(1) = FirstFactorName
         ' Columns 2 to 4 print the square root of each variance, scaled by Humidity, and formatted
         ' with Names(1). The percentage columns use Names(2).
         _rowValues(2) = ListSamples.FormatNumberValue(Math.Sqrt(Sigmas(1)) * Humidity, Names(1))

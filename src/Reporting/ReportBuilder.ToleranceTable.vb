@@ -20,7 +20,7 @@ Namespace Reporting
             ' never carry over. Slot 0 is never used, and slot 6 stays empty and prints as a blank
             ' column.
             ReDim _rowValues(6)
-            _rowValues(1) = Mnemonic
+            _rowValues(1) = FirstFactorName
             ' Each array entry is a variance. Its square root is a standard deviation, scaled by
             ' Humidity, e.g. variance 0.04 with Humidity 6 gives 0.2 * 6 = 1.2.
             _rowValues(2) = ListSamples.FormatNumberValue(Math.Sqrt(Sigmas(1)) * Humidity, Names(1))

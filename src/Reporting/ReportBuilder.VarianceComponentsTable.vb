@@ -5,15 +5,15 @@ Namespace Reporting
 
         ''' <summary>
         ''' Writes one table as a title, header rows, one row per source and a closing total row.
-        ''' Elevation = 0 gives seven rows whose limits come from Sigmas, Taus and their scalar
-        ''' counterparts. Any other Elevation gives four rows whose limit column is scaled by
+        ''' OmitSecondFactor = 0 gives seven rows whose limits come from Sigmas, Taus and their scalar
+        ''' counterparts. Any other OmitSecondFactor gives four rows whose limit column is scaled by
         ''' Humidity.
         ''' </summary>
         Private Sub BuildReport()
             ActiveCount = 0
             AutoReportModule.ApplyRulerJustifications(Rulers(5), Cursor)
             AutoReportModule.SetReportTitleOnly(StringTable.ReadString(872165), 0, Cursor)
-            If Elevation = 0 Then
+            If OmitSecondFactor = 0 Then
                 ' Both limit headers carry the confidence percentage, so a SignificanceLevel of 0.05
                 ' prints 95.
                 AutoReportModule.Invoke("", 0, "", 0, "", 0, "", 0, StringTable.ReadString(370220) & CStr(100 * (1 - SignificanceLevel)) & StringTable.ReadString(29421), 0, StringTable.ReadString(370291) & CStr(100 * (1 - SignificanceLevel)) & StringTable.ReadString(29421), 0, "", 0, Cursor)
@@ -29,8 +29,8 @@ Namespace Reporting
             ' array so no cell from the previous row carries over, which matters where column 7
             ' stays Nothing.
             _rowValues = New Object(7) {}
-            _rowValues(1) = Mnemonic
-            If Elevation = 0 Then
+            _rowValues(1) = FirstFactorName
+            If OmitSecondFactor = 0 Then
                 _rowValues(2) = ListSamples.FormatNumberValue(Loads(1), Names(3))
                 _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Loads(1)), Names(1))
                 _rowValues(5) = ListSamples.FormatNumberValue(Math.Sqrt(Sigmas(1)), Names(1))
@@ -56,14 +56,14 @@ Namespace Reporting
                 ' Sigmas or Taus.
                 _rowValues(5) = ListSamples.FormatNumberValue(Humidity * Math.Sqrt(Stresses(1)), Names(1))
                 ' Share columns shift left in this layout, so column 6 holds the
-                ' standard-deviation share that column 7 holds when Elevation = 0.
+                ' standard-deviation share that column 7 holds when OmitSecondFactor = 0.
                 _rowValues(6) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Stresses(1) / Stresses(3)), Names(2))
                 _rowValues(3) = ListSamples.FormatNumberValue(100 * Stresses(1) / Stresses(3), Names(2))
             End If
             AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, Cursor, "", 0)
-            If Elevation = 0 Then
+            If OmitSecondFactor = 0 Then
                 _rowValues = New Object(7) {}
-                _rowValues(1) = BaseTitle
+                _rowValues(1) = SecondFactorName
                 _rowValues(2) = ListSamples.FormatNumberValue(Loads(2), Names(3))
                 _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Loads(2)), Names(1))
                 _rowValues(5) = ListSamples.FormatNumberValue(Math.Sqrt(Sigmas(2)), Names(1))
@@ -72,7 +72,7 @@ Namespace Reporting
                 _rowValues(3) = ListSamples.FormatNumberValue(100 * Loads(2) / LoadZ, Names(2))
                 AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, Cursor, "", 0)
             End If
-            If Elevation = 0 Then
+            If OmitSecondFactor = 0 Then
                 _rowValues = New Object(7) {}
                 _rowValues(1) = StringTable.ReadString(1111267)
                 _rowValues(2) = ListSamples.FormatNumberValue(Loads(3), Names(3))
@@ -83,7 +83,7 @@ Namespace Reporting
                 _rowValues(3) = ListSamples.FormatNumberValue(100 * Loads(3) / LoadZ, Names(2))
                 AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, Cursor, "", 0)
             End If
-            If Elevation = 0 Then
+            If OmitSecondFactor = 0 Then
                 _rowValues = New Object(7) {}
                 _rowValues(1) = StringTable.ReadString(1111326)
                 _rowValues(2) = ListSamples.FormatNumberValue(Density, Names(3))
@@ -96,7 +96,7 @@ Namespace Reporting
             End If
             _rowValues = New Object(7) {}
             _rowValues(1) = StringTable.ReadString(1111357)
-            If Elevation = 0 Then
+            If OmitSecondFactor = 0 Then
                 _rowValues(2) = ListSamples.FormatNumberValue(Loads(4), Names(3))
                 _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Loads(4)), Names(1))
                 _rowValues(5) = ListSamples.FormatNumberValue(Math.Sqrt(Sigmas(4)), Names(1))
@@ -113,7 +113,7 @@ Namespace Reporting
             AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, Cursor, "", 0)
             _rowValues = New Object(7) {}
             _rowValues(1) = StringTable.ReadString(1111384)
-            If Elevation <> 0 Then
+            If OmitSecondFactor <> 0 Then
                 _rowValues(2) = ListSamples.FormatNumberValue(Stresses(2), Names(3))
                 _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Stresses(2)), Names(1))
                 _rowValues(5) = ListSamples.FormatNumberValue(Humidity * Math.Sqrt(Stresses(2)), Names(1))
@@ -130,7 +130,7 @@ Namespace Reporting
             AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, Cursor, "", 0)
             _rowValues = New Object(7) {}
             _rowValues(1) = StringTable.ReadString(1111399)
-            If Elevation = 0 Then
+            If OmitSecondFactor = 0 Then
                 _rowValues(2) = ListSamples.FormatNumberValue(LoadZ, Names(3))
                 _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(LoadZ), Names(1))
                 _rowValues(5) = ListSamples.FormatNumberValue(Math.Sqrt(LoadY), Names(1))

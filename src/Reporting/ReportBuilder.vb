@@ -147,7 +147,7 @@ Partial Friend NotInheritable Class ReportBuilder
     Private [Alias] As String
     Private FactorLength As Integer
     Private [Class] As Integer
-    Private Bucket As Integer
+    Private ErrorTermIndex As Integer
     Private [Set] As Integer
     Private Identifier As String
     Private SignificanceLevel As Double
@@ -169,10 +169,10 @@ Partial Friend NotInheritable Class ReportBuilder
     Private ShowFactorRows As Integer
     Private Prefix As String
     Private Digits As Integer
-    Private Mnemonic As String
+    Private FirstFactorName As String
     Private Bias As Integer
     Private Gain As Integer
-    Private BaseTitle As String
+    Private SecondFactorName As String
     Private Keyword As String
     Private Source As String
     Private Priority As Integer
@@ -267,8 +267,8 @@ Partial Friend NotInheritable Class ReportBuilder
     ''' Thirteen slots, indices 0 through 12.
     ''' </summary>
     Private Rulers(12) As Reporting2.RulerType
-    Private Elevation As Integer
-    Private Azimuth As Integer
+    Private OmitSecondFactor As Integer
+    Private WriteRow As Integer
     ''' <summary>
     ''' This array and the six below each start with one slot at index 0 holding Nothing. A ReDim
     ''' without Preserve drops whatever that slot holds.
