@@ -50,8 +50,8 @@ Namespace Reporting
             ReDim Jacobian(Anchors, Holes)
             ReDim Hessian(Anchors, Holes)
             ReDim Covariance(Anchors, Holes)
-            Welds = 0
-            Stiffeners = 0
+            ObservationCount = 0
+            MaxCellCount = 0
             ' First pass: only the column means are gathered. The centred cross-products need
             ' them, so a second pass recodes every row.
             For CurrentColumn = 1 To SampleCount
@@ -63,17 +63,17 @@ Namespace Reporting
                 Buckets(1) = Codes(1)
                 For Bias = 1 To Dimensions(2)
                     ' -1.7E+308 marks a missing within-sample value; such cells add nothing to the
-                    ' means, the cross-products or Welds.
+                    ' means, the cross-products or ObservationCount.
                     If DataGrid(Bias, CurrentColumn) <> -1.7E+308 Then
                         Codes(2) = Bias
                         Buckets(2) = Bias
                         PatternTables.ComputeLinearSumFactors(Config, Codes, Levels, _sourceIndex)
                         PatternTables.ComputeLinearSumWithOffset(Config.DataCount, Codes, Classes, Studs)
                         Exponents(_sourceIndex) = Exponents(_sourceIndex) + 1
-                        ' Stiffeners ends as the largest number of observations in any single cell
+                        ' MaxCellCount ends as the largest number of observations in any single cell
                         ' and later stands in for Dimensions(3).
-                        If Exponents(_sourceIndex) > Stiffeners Then
-                            Stiffeners = Exponents(_sourceIndex)
+                        If Exponents(_sourceIndex) > MaxCellCount Then
+                            MaxCellCount = Exponents(_sourceIndex)
                         End If
                         ColumnIndex = 0
                         ' Columns are numbered term by term in factor order. The pivot ranges
@@ -84,45 +84,45 @@ Namespace Reporting
                                 TermDf = Counts(FactorIndex)
                                 For Hits = 1 To TermDf
                                     ColumnIndex = ColumnIndex + 1
-                                    Height = 1.0#
+                                    EffectCode = 1.0#
                                     ' Column Hits-1 is read as mixed-radix digits, one per letter
                                     ' of the term, each in base (levels-1). The letter gives the
                                     ' factor as Asc-64, so A is 1.
                                     ResidueValue = Hits - 1
                                     For InnerIndex = 1 To FactorLength
-                                        Bays = Asc(Mid(FactorStrings(FactorIndex, 0), InnerIndex, 1)) - 64
-                                        Lines = Dimensions(Bays) - 1
-                                        Cells = ResidueValue Mod Lines
+                                        LetterFactor = Asc(Mid(FactorStrings(FactorIndex, 0), InnerIndex, 1)) - 64
+                                        DigitBase = Dimensions(LetterFactor) - 1
+                                        LevelDigit = ResidueValue Mod DigitBase
                                         ' Effect coding: the last level scores -1, the level
                                         ' matching this digit +1, others 0. For a 3-level factor,
                                         ' levels 1, 2, 3 give (1,0), (0,1), (-1,-1). Interaction
                                         ' columns are the products across letters.
-                                        If Buckets(Bays) = Dimensions(Bays) Then
+                                        If Buckets(LetterFactor) = Dimensions(LetterFactor) Then
                                             LegendreSign = -1.0#
-                                        ElseIf Buckets(Bays) = Cells + 1 Then
+                                        ElseIf Buckets(LetterFactor) = LevelDigit + 1 Then
                                             LegendreSign = 1.0#
                                         Else
                                             LegendreSign = 0.0#
                                         End If
-                                        Height *= LegendreSign
-                                        ResidueValue = (ResidueValue - Cells) \ Lines
+                                        EffectCode *= LegendreSign
+                                        ResidueValue = (ResidueValue - LevelDigit) \ DigitBase
                                     Next
-                                    Coefficients2(ColumnIndex) = Height
+                                    Coefficients2(ColumnIndex) = EffectCode
                                 Next
                             End If
                         Next
                         ColumnIndex = ColumnIndex + 1
                         Coefficients2(ColumnIndex) = DataGrid(Bias, CurrentColumn)
-                        Welds = Welds + 1
+                        ObservationCount = ObservationCount + 1
                         For Hits = 1 To InitialIndex
                             Kappas(Hits) = Kappas(Hits) + Coefficients2(Hits)
                         Next
                     End If
                 Next
             Next
-            If Welds > 0 Then
+            If ObservationCount > 0 Then
                 For Hits = 1 To InitialIndex
-                    Kappas(Hits) = Kappas(Hits) / Welds
+                    Kappas(Hits) = Kappas(Hits) / ObservationCount
                 Next
                 ' This second pass must repeat the same coding exactly, or the cross-products
                 ' would not line up with the means.
@@ -142,23 +142,23 @@ Namespace Reporting
                                     TermDf = Counts(FactorIndex)
                                     For Hits = 1 To TermDf
                                         ColumnIndex = ColumnIndex + 1
-                                        Height = 1.0#
+                                        EffectCode = 1.0#
                                         ResidueValue = Hits - 1
                                         For InnerIndex = 1 To FactorLength
-                                            Bays = Asc(Mid(FactorStrings(FactorIndex, 0), InnerIndex, 1)) - 64
-                                            Lines = Dimensions(Bays) - 1
-                                            Cells = ResidueValue Mod Lines
-                                            If Buckets(Bays) = Dimensions(Bays) Then
+                                            LetterFactor = Asc(Mid(FactorStrings(FactorIndex, 0), InnerIndex, 1)) - 64
+                                            DigitBase = Dimensions(LetterFactor) - 1
+                                            LevelDigit = ResidueValue Mod DigitBase
+                                            If Buckets(LetterFactor) = Dimensions(LetterFactor) Then
                                                 LegendreSign = -1.0#
-                                            ElseIf Buckets(Bays) = Cells + 1 Then
+                                            ElseIf Buckets(LetterFactor) = LevelDigit + 1 Then
                                                 LegendreSign = 1.0#
                                             Else
                                                 LegendreSign = 0.0#
                                             End If
-                                            Height *= LegendreSign
-                                            ResidueValue = (ResidueValue - Cells) \ Lines
+                                            EffectCode *= LegendreSign
+                                            ResidueValue = (ResidueValue - LevelDigit) \ DigitBase
                                         Next
-                                        Coefficients2(ColumnIndex) = Height
+                                        Coefficients2(ColumnIndex) = EffectCode
                                     Next
                                 End If
                             Next
@@ -181,7 +181,7 @@ Namespace Reporting
                     Next
                 Next
             End If
-            Config.RowCount = Welds
+            Config.RowCount = ObservationCount
             ' Edges counts the design columns, leaving out the response.
             Edges = InitialIndex - 1
             MatrixPrintHelpers.CopyRowsThresholded(1, Anchors, 1, Holes, Jacobian, Hessian, 1)
@@ -267,7 +267,7 @@ Namespace Reporting
             Next
             Config.ErrorDF = Counts(ErrorTermIndex)
             ErrorSS = Covariance(Braces, Hangers)
-            Dimensions(3) = Stiffeners
+            Dimensions(3) = MaxCellCount
             ReDim Loads(4)
             ReDim Coefficients(4)
             ReDim Sigmas(4)

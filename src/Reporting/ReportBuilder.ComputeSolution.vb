@@ -95,29 +95,29 @@ Namespace Reporting
                         TermDf = Counts(FactorIndex)
                         For Hits = 1 To TermDf
                             ColumnIndex = ColumnIndex + 1
-                            Height = 1
+                            EffectCode = 1
                             ' Hits - 1 is split into one digit per letter, each in base Dimensions
                             ' - 1.
                             ResidueValue = Hits - 1
                             For InnerIndex = 1 To FactorLength
-                                Bays = Asc(Mid(FactorStrings(FactorIndex, 0), InnerIndex, 1)) - 64
-                                Lines = Dimensions(Bays) - 1
-                                Cells = ResidueValue Mod Lines
+                                LetterFactor = Asc(Mid(FactorStrings(FactorIndex, 0), InnerIndex, 1)) - 64
+                                DigitBase = Dimensions(LetterFactor) - 1
+                                LevelDigit = ResidueValue Mod DigitBase
                                 ' The last level codes as -1, the level matching the digit plus
                                 ' one as 1, and any other level as 0. For a 3-level factor with
                                 ' Hits = 2, the digit is 1, so level 2 gives 1, level 3 gives -1
                                 ' and level 1 gives 0.
-                                If Buckets(Bays) = Dimensions(Bays) Then
+                                If Buckets(LetterFactor) = Dimensions(LetterFactor) Then
                                     LegendreSign = -1
-                                ElseIf Buckets(Bays) = Cells + 1 Then
+                                ElseIf Buckets(LetterFactor) = LevelDigit + 1 Then
                                     LegendreSign = 1
                                 Else
                                     LegendreSign = 0
                                 End If
-                                Height = Height * LegendreSign
-                                ResidueValue = (ResidueValue - Cells) \ Lines
+                                EffectCode = EffectCode * LegendreSign
+                                ResidueValue = (ResidueValue - LevelDigit) \ DigitBase
                             Next
-                            Coefficients2(ColumnIndex) = Height
+                            Coefficients2(ColumnIndex) = EffectCode
                         Next
                     End If
                 Next

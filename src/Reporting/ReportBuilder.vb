@@ -109,20 +109,20 @@ Partial Friend NotInheritable Class ReportBuilder
     Private Ribs As Integer
     Private Weight As Double
     Private LegendreSign As Double
-    Private Cells As Integer
-    Private Lines As Integer
-    Private Bays As Integer
+    Private LevelDigit As Integer
+    Private DigitBase As Integer
+    Private LetterFactor As Integer
     Private Spans As Integer
     Private ResidueValue As Integer
-    Private Height As Double
+    Private EffectCode As Double
     Private TermDf As Integer
     Private ColumnIndex As Integer
     Private Studs As Integer
     Private _sourceIndex As Integer
     Private ValidCount As Integer
     Private CurrentColumn As Integer
-    Private Stiffeners As Integer
-    Private Welds As Integer
+    Private MaxCellCount As Integer
+    Private ObservationCount As Integer
     Private Holes As Integer
     Private Anchors As Integer
     Private Hangers As Integer
