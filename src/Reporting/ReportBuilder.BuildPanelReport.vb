@@ -28,7 +28,7 @@ Partial Friend NotInheritable Class ReportBuilder
 
         Text = CStr(_panelObjects(24).V(0))
         Call ChartHelpers.PollForCancel()
-        Call ControlChartRules.ParseOption(_panelObjects(23).V(0), Sample, Humidity) : Call ControlChartRules.ParseOption(_panelObjects(3).V(0), Sample, Temperature) : Call ControlChartRules.ParseOption(_panelObjects(4).V(0), Bearing, Altitude) : Diameter = Math.Abs(Altitude - Temperature) : Call ControlChartRules.ParseOption(_panelObjects(5).V(0), Turns, Pitch) : Call ListSamples.LoadDefaultSizes(LabelSeed, Precision)
+        Call ControlChartRules.ParseOption(_panelObjects(23).V(0), Sample, SigmaMultiplier) : Call ControlChartRules.ParseOption(_panelObjects(3).V(0), Sample, Temperature) : Call ControlChartRules.ParseOption(_panelObjects(4).V(0), Bearing, Altitude) : ToleranceWidth = Math.Abs(Altitude - Temperature) : Call ControlChartRules.ParseOption(_panelObjects(5).V(0), Turns, Pitch) : Call ListSamples.LoadDefaultSizes(LabelSeed, Precision)
         Ranks = New Integer(0) {} : Call SpecParser.ParseIndexList(1, _panelObjects(1).V(0), GlobalSettings.FirstRowIndex, RequestedFactorCount, Ranks, False, "")
 
         Call CellClassifier.AddFactorVariable(Reductions, 6, 0, Priority, _panelObjects)

@@ -343,7 +343,7 @@ Namespace Reporting
                 Gammas(1) = Counts(2)
                 Gammas(2) = Counts(3)
                 Gammas(3) = Counts(4)
-                ProbabilityBounds.ComputeBounds(3, Alphas, Betas, Gammas, SignificanceLevel, Strain, Rotation, Displacement)
+                ProbabilityBounds.ComputeBounds(3, Alphas, Betas, Gammas, SignificanceLevel, MeasurementVariance, Rotation, Displacement)
             End If
             Alphas(1) = Dimensions(1)
             Alphas(2) = Dimensions(2)
@@ -372,7 +372,7 @@ Namespace Reporting
                 Gammas(2) = Counts(2)
                 Gammas(3) = Counts(3)
                 Gammas(4) = Counts(4)
-                ProbabilityBounds.ComputeBounds(4, Alphas, Betas, Gammas, SignificanceLevel, LoadZ, LoadY, LoadX)
+                ProbabilityBounds.ComputeBounds(4, Alphas, Betas, Gammas, SignificanceLevel, TotalVariance, LoadY, LoadX)
             End If
         End Sub
 

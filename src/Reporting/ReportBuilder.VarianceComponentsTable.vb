@@ -7,7 +7,7 @@ Namespace Reporting
         ''' Writes one table as a title, header rows, one row per source and a closing total row.
         ''' OmitSecondFactor = 0 gives seven rows whose limits come from Sigmas, Taus and their scalar
         ''' counterparts. Any other OmitSecondFactor gives four rows whose limit column is scaled by
-        ''' Humidity.
+        ''' SigmaMultiplier.
         ''' </summary>
         Private Sub BuildReport()
             ActiveCount = 0
@@ -20,9 +20,9 @@ Namespace Reporting
                 AutoReportModule.Invoke("", 0, "", 0, StringTable.ReadString(1111290), 0, StringTable.ReadString(130270), 0, StringTable.ReadString(872413), 0, StringTable.ReadString(872413), 0, StringTable.ReadString(1111290), 0, Cursor)
                 AutoReportModule.Invoke(Labels(30), 0, StringTable.ReadString(423052), 0, StringTable.ReadString(423052), 0, StringTable.ReadString(837615), 0, StringTable.ReadString(1111305), 0, StringTable.ReadString(1111305), 0, StringTable.ReadString(671639), 0, Cursor)
             Else
-                ' Humidity fills the fifth header cell and also multiplies column 5 in the rows
+                ' SigmaMultiplier fills the fifth header cell and also multiplies column 5 in the rows
                 ' below. The seventh cell stays blank because those rows leave column 7 unset.
-                AutoReportModule.Invoke("", 0, "", 0, StringTable.ReadString(1111290), 0, StringTable.ReadString(130270), 0, Humidity, ValuePrecision, StringTable.ReadString(1111290), 0, "", 0, Cursor)
+                AutoReportModule.Invoke("", 0, "", 0, StringTable.ReadString(1111290), 0, StringTable.ReadString(130270), 0, SigmaMultiplier, ValuePrecision, StringTable.ReadString(1111290), 0, "", 0, Cursor)
                 AutoReportModule.Invoke(Labels(30), 0, StringTable.ReadString(423052), 0, StringTable.ReadString(423052), 0, StringTable.ReadString(837615), 0, StringTable.ReadString(671639), 0, StringTable.ReadString(671639), 0, "", 0, Cursor)
             End If
             ' Slots 1 to 7 are the table columns and slot 0 is never used. Each row gets a new
@@ -36,10 +36,10 @@ Namespace Reporting
                 _rowValues(5) = ListSamples.FormatNumberValue(Math.Sqrt(Sigmas(1)), Names(1))
                 _rowValues(6) = ListSamples.FormatNumberValue(Math.Sqrt(Taus(1)), Names(1))
                 ' Column 3 gives the share in variance terms and column 7 in standard-deviation
-                ' terms. Loads(1) = 25 with LoadZ = 100 gives 25 in column 3 and 50 in column 7.
-                ' LoadZ divides every share in this layout and is not checked for zero here.
-                _rowValues(7) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Loads(1) / LoadZ), Names(2))
-                _rowValues(3) = ListSamples.FormatNumberValue(100 * Loads(1) / LoadZ, Names(2))
+                ' terms. Loads(1) = 25 with TotalVariance = 100 gives 25 in column 3 and 50 in column 7.
+                ' TotalVariance divides every share in this layout and is not checked for zero here.
+                _rowValues(7) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Loads(1) / TotalVariance), Names(2))
+                _rowValues(3) = ListSamples.FormatNumberValue(100 * Loads(1) / TotalVariance, Names(2))
             Else
                 ' Stresses(1) goes negative when TermMeanSquare is below DenominatorMeanSquare, and Math.Sqrt
                 ' then returns NaN for columns 4 and 5. For example, TermMeanSquare 12, DenominatorMeanSquare
@@ -52,9 +52,9 @@ Namespace Reporting
                 Stresses(3) = Stresses(1) + Stresses(2)
                 _rowValues(2) = ListSamples.FormatNumberValue(Stresses(1), Names(3))
                 _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Stresses(1)), Names(1))
-                ' Column 5 here is the standard deviation times Humidity, not a limit read from
+                ' Column 5 here is the standard deviation times SigmaMultiplier, not a limit read from
                 ' Sigmas or Taus.
-                _rowValues(5) = ListSamples.FormatNumberValue(Humidity * Math.Sqrt(Stresses(1)), Names(1))
+                _rowValues(5) = ListSamples.FormatNumberValue(SigmaMultiplier * Math.Sqrt(Stresses(1)), Names(1))
                 ' Share columns shift left in this layout, so column 6 holds the
                 ' standard-deviation share that column 7 holds when OmitSecondFactor = 0.
                 _rowValues(6) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Stresses(1) / Stresses(3)), Names(2))
@@ -68,8 +68,8 @@ Namespace Reporting
                 _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Loads(2)), Names(1))
                 _rowValues(5) = ListSamples.FormatNumberValue(Math.Sqrt(Sigmas(2)), Names(1))
                 _rowValues(6) = ListSamples.FormatNumberValue(Math.Sqrt(Taus(2)), Names(1))
-                _rowValues(7) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Loads(2) / LoadZ), Names(2))
-                _rowValues(3) = ListSamples.FormatNumberValue(100 * Loads(2) / LoadZ, Names(2))
+                _rowValues(7) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Loads(2) / TotalVariance), Names(2))
+                _rowValues(3) = ListSamples.FormatNumberValue(100 * Loads(2) / TotalVariance, Names(2))
                 AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, Cursor, "", 0)
             End If
             If OmitSecondFactor = 0 Then
@@ -79,8 +79,8 @@ Namespace Reporting
                 _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Loads(3)), Names(1))
                 _rowValues(5) = ListSamples.FormatNumberValue(Math.Sqrt(Sigmas(3)), Names(1))
                 _rowValues(6) = ListSamples.FormatNumberValue(Math.Sqrt(Taus(3)), Names(1))
-                _rowValues(7) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Loads(3) / LoadZ), Names(2))
-                _rowValues(3) = ListSamples.FormatNumberValue(100 * Loads(3) / LoadZ, Names(2))
+                _rowValues(7) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Loads(3) / TotalVariance), Names(2))
+                _rowValues(3) = ListSamples.FormatNumberValue(100 * Loads(3) / TotalVariance, Names(2))
                 AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, Cursor, "", 0)
             End If
             If OmitSecondFactor = 0 Then
@@ -90,8 +90,8 @@ Namespace Reporting
                 _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Density), Names(1))
                 _rowValues(5) = ListSamples.FormatNumberValue(Math.Sqrt(Pressure), Names(1))
                 _rowValues(6) = ListSamples.FormatNumberValue(Math.Sqrt(Stress), Names(1))
-                _rowValues(7) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Density / LoadZ), Names(2))
-                _rowValues(3) = ListSamples.FormatNumberValue(100 * Density / LoadZ, Names(2))
+                _rowValues(7) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Density / TotalVariance), Names(2))
+                _rowValues(3) = ListSamples.FormatNumberValue(100 * Density / TotalVariance, Names(2))
                 AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, Cursor, "", 0)
             End If
             _rowValues = New Object(7) {}
@@ -101,12 +101,12 @@ Namespace Reporting
                 _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Loads(4)), Names(1))
                 _rowValues(5) = ListSamples.FormatNumberValue(Math.Sqrt(Sigmas(4)), Names(1))
                 _rowValues(6) = ListSamples.FormatNumberValue(Math.Sqrt(Taus(4)), Names(1))
-                _rowValues(7) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Loads(4) / LoadZ), Names(2))
-                _rowValues(3) = ListSamples.FormatNumberValue(100 * Loads(4) / LoadZ, Names(2))
+                _rowValues(7) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Loads(4) / TotalVariance), Names(2))
+                _rowValues(3) = ListSamples.FormatNumberValue(100 * Loads(4) / TotalVariance, Names(2))
             Else
                 _rowValues(2) = ListSamples.FormatNumberValue(Stresses(2), Names(3))
                 _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Stresses(2)), Names(1))
-                _rowValues(5) = ListSamples.FormatNumberValue(Humidity * Math.Sqrt(Stresses(2)), Names(1))
+                _rowValues(5) = ListSamples.FormatNumberValue(SigmaMultiplier * Math.Sqrt(Stresses(2)), Names(1))
                 _rowValues(6) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Stresses(2) / Stresses(3)), Names(2))
                 _rowValues(3) = ListSamples.FormatNumberValue(100 * Stresses(2) / Stresses(3), Names(2))
             End If
@@ -116,33 +116,33 @@ Namespace Reporting
             If OmitSecondFactor <> 0 Then
                 _rowValues(2) = ListSamples.FormatNumberValue(Stresses(2), Names(3))
                 _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Stresses(2)), Names(1))
-                _rowValues(5) = ListSamples.FormatNumberValue(Humidity * Math.Sqrt(Stresses(2)), Names(1))
+                _rowValues(5) = ListSamples.FormatNumberValue(SigmaMultiplier * Math.Sqrt(Stresses(2)), Names(1))
                 _rowValues(6) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Stresses(2) / Stresses(3)), Names(2))
                 _rowValues(3) = ListSamples.FormatNumberValue(100 * Stresses(2) / Stresses(3), Names(2))
             Else
-                _rowValues(2) = ListSamples.FormatNumberValue(Strain, Names(3))
-                _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Strain), Names(1))
+                _rowValues(2) = ListSamples.FormatNumberValue(MeasurementVariance, Names(3))
+                _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(MeasurementVariance), Names(1))
                 _rowValues(5) = ListSamples.FormatNumberValue(Math.Sqrt(Rotation), Names(1))
                 _rowValues(6) = ListSamples.FormatNumberValue(Math.Sqrt(Displacement), Names(1))
-                _rowValues(7) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Strain / LoadZ), Names(2))
-                _rowValues(3) = ListSamples.FormatNumberValue(100 * Strain / LoadZ, Names(2))
+                _rowValues(7) = ListSamples.FormatNumberValue(100 * Math.Sqrt(MeasurementVariance / TotalVariance), Names(2))
+                _rowValues(3) = ListSamples.FormatNumberValue(100 * MeasurementVariance / TotalVariance, Names(2))
             End If
             AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, Cursor, "", 0)
             _rowValues = New Object(7) {}
             _rowValues(1) = StringTable.ReadString(1111399)
             If OmitSecondFactor = 0 Then
-                _rowValues(2) = ListSamples.FormatNumberValue(LoadZ, Names(3))
-                _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(LoadZ), Names(1))
+                _rowValues(2) = ListSamples.FormatNumberValue(TotalVariance, Names(3))
+                _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(TotalVariance), Names(1))
                 _rowValues(5) = ListSamples.FormatNumberValue(Math.Sqrt(LoadY), Names(1))
                 _rowValues(6) = ListSamples.FormatNumberValue(Math.Sqrt(LoadX), Names(1))
-                ' The total row prints a fixed 100 rather than dividing LoadZ by itself, so it
+                ' The total row prints a fixed 100 rather than dividing TotalVariance by itself, so it
                 ' reads 100 even when the component shares do not add up to it.
                 _rowValues(7) = ListSamples.FormatNumberValue(100.0, Names(2))
                 _rowValues(3) = ListSamples.FormatNumberValue(100.0, Names(2))
             Else
                 _rowValues(2) = ListSamples.FormatNumberValue(Stresses(3), Names(3))
                 _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Stresses(3)), Names(1))
-                _rowValues(5) = ListSamples.FormatNumberValue(Humidity * Math.Sqrt(Stresses(3)), Names(1))
+                _rowValues(5) = ListSamples.FormatNumberValue(SigmaMultiplier * Math.Sqrt(Stresses(3)), Names(1))
                 ' This gives 100 whenever Stresses(3) is nonzero.
                 _rowValues(6) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Stresses(3) / Stresses(3)), Names(2))
                 _rowValues(3) = ListSamples.FormatNumberValue(100 * Stresses(3) / Stresses(3), Names(2))

@@ -6,7 +6,7 @@ Partial Friend NotInheritable Class ReportBuilder
     ''' Every part of this partial class shares these fields, and each ReportBuilder instance has
     ''' its own copy. Numeric fields start at zero until they are assigned.
     ''' </summary>
-    Private Depth As Double
+    Private PercentTolerance As Double
     Private PValue As Double
     Private NumeratorDf As Double
     Private FRatio As Double
@@ -86,13 +86,13 @@ Partial Friend NotInheritable Class ReportBuilder
     Private DiagRow As Integer
     Private LoadX As Double
     Private LoadY As Double
-    Private LoadZ As Double
+    Private TotalVariance As Double
     Private Moment As Double
     Private Shear As Double
     Private Torque As Double
     Private Displacement As Double
     Private Rotation As Double
-    Private Strain As Double
+    Private MeasurementVariance As Double
     Private Stress As Double
     Private Pressure As Double
     Private Density As Double
@@ -181,11 +181,11 @@ Partial Friend NotInheritable Class ReportBuilder
     Private LabelSeed As Integer
     Private Pitch As Double
     Private Turns As Integer
-    Private Diameter As Double
+    Private ToleranceWidth As Double
     Private Altitude As Double
     Private Bearing As Integer
     Private Temperature As Double
-    Private Humidity As Double
+    Private SigmaMultiplier As Double
     Private Sample As Integer
     Private Text As String
     Private Hits As Integer
