@@ -331,7 +331,7 @@ Namespace Reporting
                 Gammas(1) = Counts(2)
                 Gammas(2) = Counts(3)
                 Gammas(3) = Counts(4)
-                ProbabilityBounds.ComputeBounds(-3, Alphas, Betas, Gammas, SignificanceLevel, Density, Pressure, Stress)
+                ProbabilityBounds.ComputeBounds(-3, Alphas, Betas, Gammas, SignificanceLevel, ReproducibilityVariance, ReproducibilityLower, ReproducibilityUpper)
             End If
             If Dimensions(1) * Dimensions(3) > 0 Then
                 Alphas(1) = 1.0# / (Dimensions(1) * Dimensions(3))
@@ -343,7 +343,7 @@ Namespace Reporting
                 Gammas(1) = Counts(2)
                 Gammas(2) = Counts(3)
                 Gammas(3) = Counts(4)
-                ProbabilityBounds.ComputeBounds(3, Alphas, Betas, Gammas, SignificanceLevel, MeasurementVariance, Rotation, Displacement)
+                ProbabilityBounds.ComputeBounds(3, Alphas, Betas, Gammas, SignificanceLevel, MeasurementVariance, MeasurementVarianceLower, MeasurementVarianceUpper)
             End If
             Alphas(1) = Dimensions(1)
             Alphas(2) = Dimensions(2)
@@ -372,7 +372,7 @@ Namespace Reporting
                 Gammas(2) = Counts(2)
                 Gammas(3) = Counts(3)
                 Gammas(4) = Counts(4)
-                ProbabilityBounds.ComputeBounds(4, Alphas, Betas, Gammas, SignificanceLevel, TotalVariance, LoadY, LoadX)
+                ProbabilityBounds.ComputeBounds(4, Alphas, Betas, Gammas, SignificanceLevel, TotalVariance, TotalVarianceLower, TotalVarianceUpper)
             End If
         End Sub
 

@@ -86,19 +86,19 @@ Partial Friend NotInheritable Class ReportBuilder
         If ToleranceWidth > 0.0# Then
             ReDim _rowValues(4)
             _rowValues(1) = StringTable.ReadString(1111920)
-            ' This is 300 * root / ToleranceWidth. For example, Rotation = 0.25 with ToleranceWidth = 10 gives
+            ' This is 300 * root / ToleranceWidth. For example, MeasurementVarianceLower = 0.25 with ToleranceWidth = 10 gives
             ' 300 * 0.5 / 10 = 15.
-            _rowValues(2) = ListSamples.FormatNumberValue(300.0# * System.Math.Sqrt(Rotation) / ToleranceWidth, Names(2))
+            _rowValues(2) = ListSamples.FormatNumberValue(300.0# * System.Math.Sqrt(MeasurementVarianceLower) / ToleranceWidth, Names(2))
             _rowValues(3) = ListSamples.FormatNumberValue(300.0# * System.Math.Sqrt(MeasurementVariance) / ToleranceWidth, Names(2))
-            _rowValues(4) = ListSamples.FormatNumberValue(300.0# * System.Math.Sqrt(Displacement) / ToleranceWidth, Names(2))
+            _rowValues(4) = ListSamples.FormatNumberValue(300.0# * System.Math.Sqrt(MeasurementVarianceUpper) / ToleranceWidth, Names(2))
             AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, Cursor, "", 0)
             ReDim _rowValues(4)
             _rowValues(1) = StringTable.ReadString(1111955)
             ' The factor is 600 instead of 300, so every cell in this row is exactly double the
             ' one above it.
-            _rowValues(2) = ListSamples.FormatNumberValue(600.0# * System.Math.Sqrt(Rotation) / ToleranceWidth, Names(2))
+            _rowValues(2) = ListSamples.FormatNumberValue(600.0# * System.Math.Sqrt(MeasurementVarianceLower) / ToleranceWidth, Names(2))
             _rowValues(3) = ListSamples.FormatNumberValue(600.0# * System.Math.Sqrt(MeasurementVariance) / ToleranceWidth, Names(2))
-            _rowValues(4) = ListSamples.FormatNumberValue(600.0# * System.Math.Sqrt(Displacement) / ToleranceWidth, Names(2))
+            _rowValues(4) = ListSamples.FormatNumberValue(600.0# * System.Math.Sqrt(MeasurementVarianceUpper) / ToleranceWidth, Names(2))
             AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, Cursor, "", 0)
         End If
         ' The comparison is strict. Shear = 4.5 gives a root of exactly 3, which takes the Else
@@ -109,10 +109,10 @@ Partial Friend NotInheritable Class ReportBuilder
             AutoReportModule.AddBottomInfo1Parts(Labels(18) + Labels(19), 0, Cursor, 3)
         End If
         If ToleranceWidth > 0.0# Then
-            ' This test uses the Displacement figure at the 300 factor, not the 600 one.
-            ' Displacement = 0.25 with ToleranceWidth = 6 gives exactly 25, which selects the first
+            ' This test uses the MeasurementVarianceUpper figure at the 300 factor, not the 600 one.
+            ' MeasurementVarianceUpper = 0.25 with ToleranceWidth = 6 gives exactly 25, which selects the first
             ' note.
-            If 300.0# * System.Math.Sqrt(Displacement) / ToleranceWidth <= 25.0# Then
+            If 300.0# * System.Math.Sqrt(MeasurementVarianceUpper) / ToleranceWidth <= 25.0# Then
                 AutoReportModule.AddBottomInfo1Parts(Labels(23) + Labels(25), 0, Cursor, 3)
             Else
                 AutoReportModule.AddBottomInfo1Parts(Labels(31) + Labels(36), 0, Cursor, 3)

@@ -40,13 +40,13 @@ Partial Friend NotInheritable Class ReportBuilder
         AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, Cursor, "", 0)
         _rowValues = New Object(7) {}
         _rowValues(1) = StringTable.ReadString(1111326)
-        _rowValues(2) = ListSamples.FormatNumberValue(SigmaMultiplier * Math.Sqrt(Pressure), Names(1))
-        _rowValues(3) = ListSamples.FormatNumberValue(SigmaMultiplier * Math.Sqrt(Density), Names(1))
-        _rowValues(4) = ListSamples.FormatNumberValue(SigmaMultiplier * Math.Sqrt(Stress), Names(1))
-        ' This row takes its percentages from Density, the value also shown in column 3, matching
+        _rowValues(2) = ListSamples.FormatNumberValue(SigmaMultiplier * Math.Sqrt(ReproducibilityLower), Names(1))
+        _rowValues(3) = ListSamples.FormatNumberValue(SigmaMultiplier * Math.Sqrt(ReproducibilityVariance), Names(1))
+        _rowValues(4) = ListSamples.FormatNumberValue(SigmaMultiplier * Math.Sqrt(ReproducibilityUpper), Names(1))
+        ' This row takes its percentages from ReproducibilityVariance, the value also shown in column 3, matching
         ' how the other rows use their middle column.
-        _rowValues(5) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Density / TotalVariance), Names(2))
-        _rowValues(6) = ListSamples.FormatNumberValue(100 * Density / TotalVariance, Names(2))
+        _rowValues(5) = ListSamples.FormatNumberValue(100 * Math.Sqrt(ReproducibilityVariance / TotalVariance), Names(2))
+        _rowValues(6) = ListSamples.FormatNumberValue(100 * ReproducibilityVariance / TotalVariance, Names(2))
         AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, Cursor, "", 0)
         _rowValues = New Object(6) {}
         _rowValues(1) = StringTable.ReadString(1111357)
@@ -58,17 +58,17 @@ Partial Friend NotInheritable Class ReportBuilder
         AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, Cursor, "", 0)
         _rowValues = New Object(6) {}
         _rowValues(1) = StringTable.ReadString(1111384)
-        _rowValues(2) = ListSamples.FormatNumberValue(Math.Sqrt(Rotation) * SigmaMultiplier, Names(1))
+        _rowValues(2) = ListSamples.FormatNumberValue(Math.Sqrt(MeasurementVarianceLower) * SigmaMultiplier, Names(1))
         _rowValues(3) = ListSamples.FormatNumberValue(Math.Sqrt(MeasurementVariance) * SigmaMultiplier, Names(1))
-        _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Displacement) * SigmaMultiplier, Names(1))
+        _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(MeasurementVarianceUpper) * SigmaMultiplier, Names(1))
         _rowValues(5) = ListSamples.FormatNumberValue(100 * Math.Sqrt(MeasurementVariance / TotalVariance), Names(2))
         _rowValues(6) = ListSamples.FormatNumberValue(100 * MeasurementVariance / TotalVariance, Names(2))
         AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, Cursor, "", 0)
         _rowValues = New Object(6) {}
         _rowValues(1) = StringTable.ReadString(1111399)
-        _rowValues(2) = ListSamples.FormatNumberValue(Math.Sqrt(LoadY) * SigmaMultiplier, Names(1))
+        _rowValues(2) = ListSamples.FormatNumberValue(Math.Sqrt(TotalVarianceLower) * SigmaMultiplier, Names(1))
         _rowValues(3) = ListSamples.FormatNumberValue(Math.Sqrt(TotalVariance) * SigmaMultiplier, Names(1))
-        _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(LoadX) * SigmaMultiplier, Names(1))
+        _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(TotalVarianceUpper) * SigmaMultiplier, Names(1))
         ' This total row divides TotalVariance by itself, so both percentages are fixed at 100 rather than
         ' computed.
         _rowValues(5) = ListSamples.FormatNumberValue(100.0, Names(2))

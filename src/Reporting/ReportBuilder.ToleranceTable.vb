@@ -52,10 +52,10 @@ Namespace Reporting
             ' arrays.
             ReDim _rowValues(7)
             _rowValues(1) = StringTable.ReadString(1111326)
-            _rowValues(2) = ListSamples.FormatNumberValue(SigmaMultiplier * Math.Sqrt(Pressure), Names(1))
-            _rowValues(3) = ListSamples.FormatNumberValue(SigmaMultiplier * Math.Sqrt(Density), Names(1))
-            _rowValues(4) = ListSamples.FormatNumberValue(SigmaMultiplier * Math.Sqrt(Stress), Names(1))
-            _rowValues(5) = ListSamples.FormatNumberValue(SigmaMultiplier * 100 * Math.Sqrt(Density) / ToleranceWidth, Names(2))
+            _rowValues(2) = ListSamples.FormatNumberValue(SigmaMultiplier * Math.Sqrt(ReproducibilityLower), Names(1))
+            _rowValues(3) = ListSamples.FormatNumberValue(SigmaMultiplier * Math.Sqrt(ReproducibilityVariance), Names(1))
+            _rowValues(4) = ListSamples.FormatNumberValue(SigmaMultiplier * Math.Sqrt(ReproducibilityUpper), Names(1))
+            _rowValues(5) = ListSamples.FormatNumberValue(SigmaMultiplier * 100 * Math.Sqrt(ReproducibilityVariance) / ToleranceWidth, Names(2))
             AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, Cursor, "", 0)
 
             ReDim _rowValues(6)
@@ -68,9 +68,9 @@ Namespace Reporting
 
             ReDim _rowValues(6)
             _rowValues(1) = StringTable.ReadString(1111384)
-            _rowValues(2) = ListSamples.FormatNumberValue(Math.Sqrt(Rotation) * SigmaMultiplier, Names(1))
+            _rowValues(2) = ListSamples.FormatNumberValue(Math.Sqrt(MeasurementVarianceLower) * SigmaMultiplier, Names(1))
             _rowValues(3) = ListSamples.FormatNumberValue(Math.Sqrt(MeasurementVariance) * SigmaMultiplier, Names(1))
-            _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Displacement) * SigmaMultiplier, Names(1))
+            _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(MeasurementVarianceUpper) * SigmaMultiplier, Names(1))
             ' PercentTolerance is kept because it alone decides the rating below, so it must be assigned
             ' before the threshold checks.
             PercentTolerance = SigmaMultiplier * 100 * Math.Sqrt(MeasurementVariance) / ToleranceWidth
@@ -79,9 +79,9 @@ Namespace Reporting
 
             ReDim _rowValues(6)
             _rowValues(1) = StringTable.ReadString(1111399)
-            _rowValues(2) = ListSamples.FormatNumberValue(Math.Sqrt(LoadY) * SigmaMultiplier, Names(1))
+            _rowValues(2) = ListSamples.FormatNumberValue(Math.Sqrt(TotalVarianceLower) * SigmaMultiplier, Names(1))
             _rowValues(3) = ListSamples.FormatNumberValue(Math.Sqrt(TotalVariance) * SigmaMultiplier, Names(1))
-            _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(LoadX) * SigmaMultiplier, Names(1))
+            _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(TotalVarianceUpper) * SigmaMultiplier, Names(1))
             _rowValues(5) = ListSamples.FormatNumberValue(SigmaMultiplier * 100 * Math.Sqrt(TotalVariance) / ToleranceWidth, Names(2))
             AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, Cursor, "", 0)
 

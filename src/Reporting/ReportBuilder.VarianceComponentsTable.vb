@@ -86,12 +86,12 @@ Namespace Reporting
             If OmitSecondFactor = 0 Then
                 _rowValues = New Object(7) {}
                 _rowValues(1) = StringTable.ReadString(1111326)
-                _rowValues(2) = ListSamples.FormatNumberValue(Density, Names(3))
-                _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(Density), Names(1))
-                _rowValues(5) = ListSamples.FormatNumberValue(Math.Sqrt(Pressure), Names(1))
-                _rowValues(6) = ListSamples.FormatNumberValue(Math.Sqrt(Stress), Names(1))
-                _rowValues(7) = ListSamples.FormatNumberValue(100 * Math.Sqrt(Density / TotalVariance), Names(2))
-                _rowValues(3) = ListSamples.FormatNumberValue(100 * Density / TotalVariance, Names(2))
+                _rowValues(2) = ListSamples.FormatNumberValue(ReproducibilityVariance, Names(3))
+                _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(ReproducibilityVariance), Names(1))
+                _rowValues(5) = ListSamples.FormatNumberValue(Math.Sqrt(ReproducibilityLower), Names(1))
+                _rowValues(6) = ListSamples.FormatNumberValue(Math.Sqrt(ReproducibilityUpper), Names(1))
+                _rowValues(7) = ListSamples.FormatNumberValue(100 * Math.Sqrt(ReproducibilityVariance / TotalVariance), Names(2))
+                _rowValues(3) = ListSamples.FormatNumberValue(100 * ReproducibilityVariance / TotalVariance, Names(2))
                 AutoReportModule.AppendValues(_rowValues(1), 0, _rowValues(2), ValuePrecision, _rowValues(3), ValuePrecision, _rowValues(4), ValuePrecision, _rowValues(5), ValuePrecision, _rowValues(6), ValuePrecision, _rowValues(7), ValuePrecision, Cursor, "", 0)
             End If
             _rowValues = New Object(7) {}
@@ -122,8 +122,8 @@ Namespace Reporting
             Else
                 _rowValues(2) = ListSamples.FormatNumberValue(MeasurementVariance, Names(3))
                 _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(MeasurementVariance), Names(1))
-                _rowValues(5) = ListSamples.FormatNumberValue(Math.Sqrt(Rotation), Names(1))
-                _rowValues(6) = ListSamples.FormatNumberValue(Math.Sqrt(Displacement), Names(1))
+                _rowValues(5) = ListSamples.FormatNumberValue(Math.Sqrt(MeasurementVarianceLower), Names(1))
+                _rowValues(6) = ListSamples.FormatNumberValue(Math.Sqrt(MeasurementVarianceUpper), Names(1))
                 _rowValues(7) = ListSamples.FormatNumberValue(100 * Math.Sqrt(MeasurementVariance / TotalVariance), Names(2))
                 _rowValues(3) = ListSamples.FormatNumberValue(100 * MeasurementVariance / TotalVariance, Names(2))
             End If
@@ -133,8 +133,8 @@ Namespace Reporting
             If OmitSecondFactor = 0 Then
                 _rowValues(2) = ListSamples.FormatNumberValue(TotalVariance, Names(3))
                 _rowValues(4) = ListSamples.FormatNumberValue(Math.Sqrt(TotalVariance), Names(1))
-                _rowValues(5) = ListSamples.FormatNumberValue(Math.Sqrt(LoadY), Names(1))
-                _rowValues(6) = ListSamples.FormatNumberValue(Math.Sqrt(LoadX), Names(1))
+                _rowValues(5) = ListSamples.FormatNumberValue(Math.Sqrt(TotalVarianceLower), Names(1))
+                _rowValues(6) = ListSamples.FormatNumberValue(Math.Sqrt(TotalVarianceUpper), Names(1))
                 ' The total row prints a fixed 100 rather than dividing TotalVariance by itself, so it
                 ' reads 100 even when the component shares do not add up to it.
                 _rowValues(7) = ListSamples.FormatNumberValue(100.0, Names(2))

@@ -84,18 +84,18 @@ Partial Friend NotInheritable Class ReportBuilder
     Private Channel As Integer
     Private Column As Integer
     Private DiagRow As Integer
-    Private LoadX As Double
-    Private LoadY As Double
+    Private TotalVarianceUpper As Double
+    Private TotalVarianceLower As Double
     Private TotalVariance As Double
     Private Moment As Double
     Private Shear As Double
     Private Torque As Double
-    Private Displacement As Double
-    Private Rotation As Double
+    Private MeasurementVarianceUpper As Double
+    Private MeasurementVarianceLower As Double
     Private MeasurementVariance As Double
-    Private Stress As Double
-    Private Pressure As Double
-    Private Density As Double
+    Private ReproducibilityUpper As Double
+    Private ReproducibilityLower As Double
+    Private ReproducibilityVariance As Double
     Private ErrorSS As Double
     Private TotalSS As Double
     Private Sides As Integer
