@@ -89,10 +89,10 @@ Partial Friend NotInheritable Class ReportBuilder
 				End Select
 
 				_rowValues(2) = TermDf
-				_rowValues(3) = Intervals(Hits)
+				_rowValues(3) = TermSumSquares(Hits)
 
 				If TermDf > 0 Then
-					TermMeanSquare = Intervals(Hits) / TermDf
+					TermMeanSquare = TermSumSquares(Hits) / TermDf
 					_rowValues(4) = TermMeanSquare
 					If GroupKeys(Hits) > 0 Then
 						' If the term's key equals ErrorTermIndex, the residual mean square and
@@ -107,7 +107,7 @@ Partial Friend NotInheritable Class ReportBuilder
 						Else
 							DenominatorDf = Counts(GroupKeys(Hits))
 							If DenominatorDf > 0 Then
-								DenominatorMeanSquare = Intervals(GroupKeys(Hits)) / Counts(GroupKeys(Hits))
+								DenominatorMeanSquare = TermSumSquares(GroupKeys(Hits)) / Counts(GroupKeys(Hits))
 							Else
 								DenominatorMeanSquare = 0
 							End If

@@ -13,7 +13,7 @@ Namespace Reporting
             ' The ErrorTermIndex slot holds the error term. It is never coded as columns, but its flag is
             ' set, and Counts(ErrorTermIndex) later becomes the error degrees of freedom.
             ReDim Flags(ErrorTermIndex)
-            ReDim Coefficients(ErrorTermIndex)
+            ReDim MeanSquares(ErrorTermIndex)
             For FactorIndex = 1 To Config.FactorCount
                 ' Flags keeps the size from before exclusion, so a term dropped on the next lines
                 ' still takes its columns from the error degrees of freedom.
@@ -206,8 +206,8 @@ Namespace Reporting
             ' The fully pivoted matrix is kept in Covariance as the starting point for each
             ' per-term pass.
             MatrixPrintHelpers.CopyRowsThresholded(1, Anchors, 1, Holes, Hessian, Covariance, 1)
-            ReDim Intervals(ErrorTermIndex)
-            Intervals([Class]) = Hessian(Braces, Hangers)
+            ReDim TermSumSquares(ErrorTermIndex)
+            TermSumSquares([Class]) = Hessian(Braces, Hangers)
             Faces = 0
             Segments = 0
             For Sides = 1 To Config.FactorCount
@@ -236,9 +236,9 @@ Namespace Reporting
                     ' The term's sum of squares is the change in the response's diagonal entry
                     ' when only its own columns are pivoted again. Changes below ChartScale are
                     ' reported as zero.
-                    Intervals(Sides) = Math.Abs(Hessian(Braces, Hangers) - Covariance(Braces, Hangers))
-                    If Intervals(Sides) < GlobalSettings.ChartScale Then
-                        Intervals(Sides) = 0.0#
+                    TermSumSquares(Sides) = Math.Abs(Hessian(Braces, Hangers) - Covariance(Braces, Hangers))
+                    If TermSumSquares(Sides) < GlobalSettings.ChartScale Then
+                        TermSumSquares(Sides) = 0.0#
                     End If
                 End If
             Next
@@ -253,14 +253,14 @@ Namespace Reporting
                 End If
             Next
             ChartHelpers.PollForCancel()
-            If Intervals(ErrorTermIndex) < 0.0# Then
-                Intervals(ErrorTermIndex) = 0.0#
+            If TermSumSquares(ErrorTermIndex) < 0.0# Then
+                TermSumSquares(ErrorTermIndex) = 0.0#
             End If
             ' A term with zero df reports no sum of squares. Negative df, including the error df,
             ' are clamped to zero.
             For FactorIndex = 1 To ErrorTermIndex
                 If Counts(FactorIndex) = 0 Then
-                    Intervals(FactorIndex) = 0.0#
+                    TermSumSquares(FactorIndex) = 0.0#
                 ElseIf Counts(FactorIndex) < 0 Then
                     Counts(FactorIndex) = 0
                 End If
@@ -269,7 +269,7 @@ Namespace Reporting
             ErrorSS = Covariance(Braces, Hangers)
             Dimensions(3) = MaxCellCount
             ReDim Loads(4)
-            ReDim Coefficients(4)
+            ReDim MeanSquares(4)
             ReDim Sigmas(4)
             ReDim Taus(4)
             ReDim Alphas(4)
@@ -280,9 +280,9 @@ Namespace Reporting
             ' and used below.
             For Hits = 1 To 4
                 If Counts(Hits) > 0 Then
-                    Coefficients(Hits) = Intervals(Hits) / Counts(Hits)
+                    MeanSquares(Hits) = TermSumSquares(Hits) / Counts(Hits)
                 Else
-                    Coefficients(Hits) = 0.0#
+                    MeanSquares(Hits) = 0.0#
                 End If
             Next
             ' The guard stops division by zero; Dimensions(3) is 0 when no row was valid.
@@ -290,8 +290,8 @@ Namespace Reporting
                 ' Weights give (MS1 - MS3)/(d2*d3). With d2=3 and d3=2, that is 1/6 and -1/6.
                 Alphas(1) = 1.0# / (Dimensions(2) * Dimensions(3))
                 Alphas(2) = -1.0# / (Dimensions(2) * Dimensions(3))
-                Betas(1) = Coefficients(1)
-                Betas(2) = Coefficients(3)
+                Betas(1) = MeanSquares(1)
+                Betas(2) = MeanSquares(3)
                 Gammas(1) = Counts(1)
                 Gammas(2) = Counts(3)
                 ProbabilityBounds.ComputeBounds(-2, Alphas, Betas, Gammas, SignificanceLevel, Loads(1), Sigmas(1), Taus(1))
@@ -299,8 +299,8 @@ Namespace Reporting
             If Dimensions(1) * Dimensions(3) > 0 Then
                 Alphas(1) = 1.0# / (Dimensions(1) * Dimensions(3))
                 Alphas(2) = -1.0# / (Dimensions(1) * Dimensions(3))
-                Betas(1) = Coefficients(2)
-                Betas(2) = Coefficients(3)
+                Betas(1) = MeanSquares(2)
+                Betas(2) = MeanSquares(3)
                 Gammas(1) = Counts(2)
                 Gammas(2) = Counts(3)
                 ProbabilityBounds.ComputeBounds(-2, Alphas, Betas, Gammas, SignificanceLevel, Loads(2), Sigmas(2), Taus(2))
@@ -308,8 +308,8 @@ Namespace Reporting
             If Dimensions(3) > 0 Then
                 Alphas(1) = 1.0# / Dimensions(3)
                 Alphas(2) = -1.0# / Dimensions(3)
-                Betas(1) = Coefficients(3)
-                Betas(2) = Coefficients(4)
+                Betas(1) = MeanSquares(3)
+                Betas(2) = MeanSquares(4)
                 Gammas(1) = Counts(3)
                 Gammas(2) = Counts(4)
                 ProbabilityBounds.ComputeBounds(-2, Alphas, Betas, Gammas, SignificanceLevel, Loads(3), Sigmas(3), Taus(3))
@@ -317,7 +317,7 @@ Namespace Reporting
             ' Only the slots up to the count passed are set here. Later slots of Alphas, Betas and
             ' Gammas keep values from earlier calls.
             Alphas(1) = 1.0#
-            Betas(1) = Coefficients(4)
+            Betas(1) = MeanSquares(4)
             Gammas(1) = Counts(4)
             ProbabilityBounds.ComputeBounds(1, Alphas, Betas, Gammas, SignificanceLevel, Loads(4), Sigmas(4), Taus(4))
             If Dimensions(1) * Dimensions(3) > 0 Then
@@ -325,9 +325,9 @@ Namespace Reporting
                 ' With d1=2 and d3=2, the weights are 1/4, 1/4 and -1/2.
                 Alphas(2) = (Dimensions(1) - 1) / (Dimensions(1) * Dimensions(3))
                 Alphas(3) = -1.0# / Dimensions(3)
-                Betas(1) = Coefficients(2)
-                Betas(2) = Coefficients(3)
-                Betas(3) = Coefficients(4)
+                Betas(1) = MeanSquares(2)
+                Betas(2) = MeanSquares(3)
+                Betas(3) = MeanSquares(4)
                 Gammas(1) = Counts(2)
                 Gammas(2) = Counts(3)
                 Gammas(3) = Counts(4)
@@ -337,9 +337,9 @@ Namespace Reporting
                 Alphas(1) = 1.0# / (Dimensions(1) * Dimensions(3))
                 Alphas(2) = (Dimensions(1) - 1) / (Dimensions(1) * Dimensions(3))
                 Alphas(3) = (Dimensions(3) - 1) / Dimensions(3)
-                Betas(1) = Coefficients(2)
-                Betas(2) = Coefficients(3)
-                Betas(3) = Coefficients(4)
+                Betas(1) = MeanSquares(2)
+                Betas(2) = MeanSquares(3)
+                Betas(3) = MeanSquares(4)
                 Gammas(1) = Counts(2)
                 Gammas(2) = Counts(3)
                 Gammas(3) = Counts(4)
@@ -348,10 +348,10 @@ Namespace Reporting
             Alphas(1) = Dimensions(1)
             Alphas(2) = Dimensions(2)
             Alphas(3) = Dimensions(3)
-            Betas(1) = Coefficients(1)
-            Betas(2) = Coefficients(2)
-            Betas(3) = Coefficients(3)
-            Betas(4) = Coefficients(4)
+            Betas(1) = MeanSquares(1)
+            Betas(2) = MeanSquares(2)
+            Betas(3) = MeanSquares(3)
+            Betas(4) = MeanSquares(4)
             Gammas(1) = Counts(1)
             Gammas(2) = Counts(2)
             Gammas(3) = Counts(3)
@@ -364,10 +364,10 @@ Namespace Reporting
                 ' 6*1/12 = 0.5.
                 Alphas(3) = (Dimensions(1) * Dimensions(2) - Dimensions(1) - Dimensions(2)) / (Dimensions(1) * Dimensions(2) * Dimensions(3))
                 Alphas(4) = Dimensions(1) * Dimensions(2) * (Dimensions(3) - 1.0#) / (Dimensions(1) * Dimensions(2) * Dimensions(3))
-                Betas(1) = Coefficients(1)
-                Betas(2) = Coefficients(2)
-                Betas(3) = Coefficients(3)
-                Betas(4) = Coefficients(4)
+                Betas(1) = MeanSquares(1)
+                Betas(2) = MeanSquares(2)
+                Betas(3) = MeanSquares(3)
+                Betas(4) = MeanSquares(4)
                 Gammas(1) = Counts(1)
                 Gammas(2) = Counts(2)
                 Gammas(3) = Counts(3)

@@ -209,7 +209,7 @@ Partial Friend NotInheritable Class ReportBuilder
     Private Matrix(,) As Double
     Private Config As Factors.AnalysisOptions
     Private Names() As String
-    Private Coefficients() As Double
+    Private MeanSquares() As Double
     Private Loads() As Double
     Private Stresses() As Double
     Private Titles() As String
@@ -261,7 +261,7 @@ Partial Friend NotInheritable Class ReportBuilder
     Private Columns() As Object
     Private Rates() As Double
     Private Bands() As Integer
-    Private Intervals() As Double
+    Private TermSumSquares() As Double
     Private Labels() As String
     ''' <summary>
     ''' Thirteen slots, indices 0 through 12.
