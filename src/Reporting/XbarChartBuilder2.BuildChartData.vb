@@ -54,71 +54,71 @@ Namespace Reporting
             ' Rows run over the union of the calculation and chart ranges, so points outside the
             ' calculation range are still plotted. Cancellation is polled every 100 rows to keep
             ' the cost low on large files.
-            For _bottomMargin = _chartParams.First To _chartParams.Last
-                If _bottomMargin Mod 100 = 0 Then
+            For _currentRow = _chartParams.First To _chartParams.Last
+                If _currentRow Mod 100 = 0 Then
                     ChartHelpers.PollForCancel()
                 End If
-                If FilterEvaluator.CanShowRow(_bottomMargin, True) Then
-                    _showResiduals = IsRowIncluded(_bottomMargin)
-                    If _showResiduals Then
-                        ProcDataHelpers.LoadRowValuesOrBlank(_bottomMargin, _failCount, _primaryValues, _breakValues, _topMargin)
-                        If _topMargin <> 0 Then
+                If FilterEvaluator.CanShowRow(_currentRow, True) Then
+                    _includeRow = IsRowIncluded(_currentRow)
+                    If _includeRow Then
+                        ProcDataHelpers.LoadRowValuesOrBlank(_currentRow, _failCount, _primaryValues, _breakValues, _missingCount)
+                        If _missingCount <> 0 Then
                             ' A missing label or point-label value should not reject the row, so
                             ' each one is taken back out of the missing count.
                             If _chartParams.LabelVar > 0 AndAlso _primaryValues(_residualCount).IsMissing Then
-                                _topMargin = _topMargin - 1
+                                _missingCount = _missingCount - 1
                             End If
                             If _chartParams.PointLabelVar > 0 AndAlso _primaryValues(_predictedCount).IsMissing Then
-                                _topMargin = _topMargin - 1
+                                _missingCount = _missingCount - 1
                             End If
                         End If
 
-                        If _topMargin = 0 Then
-                            _rightMargin = 0
-                            _leftMargin = 0
-                            If _pointsBelow > 0 Then
-                                _rightMargin = CDbl(_breakValues(_pointsBelow))
+                        If _missingCount = 0 Then
+                            _countValue = 0
+                            _sizeValue = 0
+                            If _countVar > 0 Then
+                                _countValue = CDbl(_breakValues(_countVar))
                             End If
-                            If _seriesCount > 0 Then
-                                _leftMargin = CDbl(_breakValues(_seriesCount))
+                            If _sizeVar > 0 Then
+                                _sizeValue = CDbl(_breakValues(_sizeVar))
                             End If
                             ' A negative count or sample size rejects the row.
-                            If _rightMargin < 0 Then
-                                _topMargin = 1
+                            If _countValue < 0 Then
+                                _missingCount = 1
                             End If
-                            If _leftMargin < 0 Then
-                                _topMargin = 1
+                            If _sizeValue < 0 Then
+                                _missingCount = 1
                             End If
                             ' For chart type 2 the size is forced to equal the count, or 1 when
                             ' the count is 0, so the stored ratio is always 1 or 0 and only the
                             ' count is used later.
                             If _chartParams.ChartType = 2 Then
-                                _leftMargin = _rightMargin
-                                If _leftMargin = 0 Then
-                                    _leftMargin = 1
+                                _sizeValue = _countValue
+                                If _sizeValue = 0 Then
+                                    _sizeValue = 1
                                 End If
                             End If
-                            If _leftMargin = 0 Then
-                                _topMargin = 1
+                            If _sizeValue = 0 Then
+                                _missingCount = 1
                             End If
                             ' Only chart type 3 accepts more counts than the sample size. For the
                             ' others, a count above the size would give a ratio over 1.
-                            If _chartParams.ChartType <> 3 AndAlso _leftMargin < _rightMargin Then
-                                _topMargin = 1
+                            If _chartParams.ChartType <> 3 AndAlso _sizeValue < _countValue Then
+                                _missingCount = 1
                             End If
                         End If
 
-                        If _topMargin = 0 Then
+                        If _missingCount = 0 Then
                             _chartParams.obscount = _chartParams.obscount + 1
-                            _subgroupData(_chartParams.obscount).Row = _bottomMargin
+                            _subgroupData(_chartParams.obscount).Row = _currentRow
                             _subgroupData(_chartParams.obscount).Segment = -1
                             ' Later segments overwrite earlier ones, so the last segment starting
                             ' at or before the row wins. The sign is negative when the row lies
                             ' past that segment's end. It stays -1 when the row comes before every
                             ' segment.
                             For _predictorIndex = 1 To _chartParams.CalcRows.NumSegments
-                                If _chartParams.CalcRows.rFirst(_predictorIndex) <= _bottomMargin Then
-                                    If _bottomMargin <= _chartParams.CalcRows.RLast(_predictorIndex) Then
+                                If _chartParams.CalcRows.rFirst(_predictorIndex) <= _currentRow Then
+                                    If _currentRow <= _chartParams.CalcRows.RLast(_predictorIndex) Then
                                         _subgroupData(_chartParams.obscount).Segment = _predictorIndex
                                     Else
                                         _subgroupData(_chartParams.obscount).Segment = -_predictorIndex
@@ -126,36 +126,36 @@ Namespace Reporting
                                 End If
                             Next
                             _selectedRow = _subgroupData(_chartParams.obscount).Segment
-                            _subgroupData(_chartParams.obscount).xbar = _rightMargin / _leftMargin
-                            _subgroupData(_chartParams.obscount).Range = _leftMargin
-                            _subgroupData(_chartParams.obscount).Ewmaxbar = _rightMargin
+                            _subgroupData(_chartParams.obscount).xbar = _countValue / _sizeValue
+                            _subgroupData(_chartParams.obscount).Range = _sizeValue
+                            _subgroupData(_chartParams.obscount).Ewmaxbar = _countValue
                             ' Only rows inside a segment's range feed its totals. Negative
                             ' segments are plotted against the limits of segment Abs(Segment), so
                             ' rows before the first segment use segment 1's limits.
                             If _selectedRow > 0 Then
-                                _chartParams.dsum(_selectedRow) = _chartParams.dsum(_selectedRow) + _rightMargin
-                                _chartParams.nSum(_selectedRow) = _chartParams.nSum(_selectedRow) + _leftMargin
+                                _chartParams.dsum(_selectedRow) = _chartParams.dsum(_selectedRow) + _countValue
+                                _chartParams.nSum(_selectedRow) = _chartParams.nSum(_selectedRow) + _sizeValue
                                 _chartParams.Count(_selectedRow) = _chartParams.Count(_selectedRow) + 1
                             End If
-                            SpecialFunctions.AdjustLimit(_leftMargin, _dataRange, _dataMedian)
+                            SpecialFunctions.AdjustLimit(_sizeValue, _dataRange, _dataMedian)
                             SpecialFunctions.AdjustLimit(_subgroupData(_chartParams.obscount).xbar, _dataSigma, _dataMean)
-                            SpecialFunctions.AdjustLimit(_rightMargin, _axisMaximum, _axisMinimum)
+                            SpecialFunctions.AdjustLimit(_countValue, _axisMaximum, _axisMinimum)
 
                             If _chartParams.LabelVar > 0 Then
-                                _outputPath = CStr(_breakValues(_chartParams.LabelVar))
-                                If _outputPath > "" Then
-                                    _rowLabels(_chartParams.obscount) = ProcDataHelpers.FormatValue(_outputPath, _secondaryFactors(1))
+                                _labelText = CStr(_breakValues(_chartParams.LabelVar))
+                                If _labelText > "" Then
+                                    _rowLabels(_chartParams.obscount) = ProcDataHelpers.FormatValue(_labelText, _secondaryFactors(1))
                                 Else
-                                    _rowLabels(_chartParams.obscount) = Format(_bottomMargin, "")
+                                    _rowLabels(_chartParams.obscount) = Format(_currentRow, "")
                                 End If
                             Else
-                                _rowLabels(_chartParams.obscount) = Format(_bottomMargin, "")
+                                _rowLabels(_chartParams.obscount) = Format(_currentRow, "")
                             End If
 
                             If _chartParams.PointLabelVar > 0 Then
-                                _outputPath = CStr(_breakValues(_chartParams.PointLabelVar))
-                                If _outputPath > "" Then
-                                    _anovaColumnNames(_chartParams.obscount) = ProcDataHelpers.FormatValue(_outputPath, _errorFactors(1))
+                                _labelText = CStr(_breakValues(_chartParams.PointLabelVar))
+                                If _labelText > "" Then
+                                    _anovaColumnNames(_chartParams.obscount) = ProcDataHelpers.FormatValue(_labelText, _pointLabelVarFactors(1))
                                 Else
                                     _anovaColumnNames(_chartParams.obscount) = ""
                                 End If
@@ -243,24 +243,24 @@ Namespace Reporting
                     ' Limits are worked out per point from that point's own size, so they vary
                     ' when sample sizes differ.
                     If Math.Abs(_subgroupData(_decimalPlaces).Segment) = _selectedRow Then
-                        _leftMargin = _subgroupData(_decimalPlaces).Range
+                        _sizeValue = _subgroupData(_decimalPlaces).Range
                         _rangeEnd = _matrixValues(_selectedRow, _gridDivisions)
                         Select Case _chartParams.ChartType
                             Case 0
                                 _subgroupData(_decimalPlaces).SSTotal = _subgroupData(_decimalPlaces).xbar
-                                _rangeStart = _baselineValue / Math.Sqrt(_leftMargin)
+                                _rangeStart = _baselineValue / Math.Sqrt(_sizeValue)
                                 LimitCalculator.UpdateChartLimits(_rangeEnd, _rangeStart, _decimalPlaces, _selectedRow, _chartParams, _subgroupData, _gridSpacing, _tickSpacing)
                                 _subgroupData(_decimalPlaces).Rprilimits.Upper = _chartParams.UpperSpec
                                 _subgroupData(_decimalPlaces).Rprilimits.Lower = _chartParams.LowerSpec
                             Case 1
                                 ' Type 1 plots counts, so the centre, the spread and the spec
                                 ' limits are all scaled by the point's size n.
-                                _rangeEnd *= _leftMargin
+                                _rangeEnd *= _sizeValue
                                 _subgroupData(_decimalPlaces).SSTotal = _subgroupData(_decimalPlaces).Ewmaxbar
-                                _rangeStart = _baselineValue * Math.Sqrt(_leftMargin)
+                                _rangeStart = _baselineValue * Math.Sqrt(_sizeValue)
                                 LimitCalculator.UpdateChartLimits(_rangeEnd, _rangeStart, _decimalPlaces, _selectedRow, _chartParams, _subgroupData, _gridSpacing, _tickSpacing)
-                                _subgroupData(_decimalPlaces).Rprilimits.Upper = _chartParams.UpperSpec * _leftMargin
-                                _subgroupData(_decimalPlaces).Rprilimits.Lower = _chartParams.LowerSpec * _leftMargin
+                                _subgroupData(_decimalPlaces).Rprilimits.Upper = _chartParams.UpperSpec * _sizeValue
+                                _subgroupData(_decimalPlaces).Rprilimits.Lower = _chartParams.LowerSpec * _sizeValue
                             Case 2
                                 _subgroupData(_decimalPlaces).SSTotal = _subgroupData(_decimalPlaces).Ewmaxbar
                                 _rangeStart = _baselineValue
@@ -271,7 +271,7 @@ Namespace Reporting
                                 ' Type 3 plots count per unit and scales the spread by 1/√n, like
                                 ' type 0.
                                 _subgroupData(_decimalPlaces).SSTotal = _subgroupData(_decimalPlaces).Ewmaxbar / _subgroupData(_decimalPlaces).Range
-                                _rangeStart = _baselineValue / Math.Sqrt(_leftMargin)
+                                _rangeStart = _baselineValue / Math.Sqrt(_sizeValue)
                                 LimitCalculator.UpdateChartLimits(_rangeEnd, _rangeStart, _decimalPlaces, _selectedRow, _chartParams, _subgroupData, _gridSpacing, _tickSpacing)
                                 _subgroupData(_decimalPlaces).Rprilimits.Upper = _chartParams.UpperSpec
                                 _subgroupData(_decimalPlaces).Rprilimits.Lower = _chartParams.LowerSpec
@@ -301,12 +301,12 @@ Namespace Reporting
                 For _decimalPlaces = 1 To _chartParams.obscount
                     _selectedRow = Math.Abs(_subgroupData(_decimalPlaces).Segment)
                     If _selectedRow > 0 Then
-                        _bottomMargin = _subgroupData(_decimalPlaces).Row
-                        If _bottomMargin > _columnIndexes(_selectedRow) Then
-                            _columnIndexes(_selectedRow) = _bottomMargin
+                        _currentRow = _subgroupData(_decimalPlaces).Row
+                        If _currentRow > _columnIndexes(_selectedRow) Then
+                            _columnIndexes(_selectedRow) = _currentRow
                         End If
-                        If _bottomMargin < _rowIndexes(_selectedRow) Then
-                            _rowIndexes(_selectedRow) = _bottomMargin
+                        If _currentRow < _rowIndexes(_selectedRow) Then
+                            _rowIndexes(_selectedRow) = _currentRow
                         End If
                     End If
                 Next

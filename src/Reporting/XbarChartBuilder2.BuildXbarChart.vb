@@ -53,7 +53,7 @@ Partial Friend NotInheritable Class XbarChartBuilder2
       _chartParams.ReportSubTitle = CStr(_panelObjects(36).V(0))
       _chartParams.PlotSubtitle = CStr(_panelObjects(37).V(0))
 
-      _binCount = ProcDataHelpers.GetNonEmptyRowCount()
+      _dataRowCount = ProcDataHelpers.GetNonEmptyRowCount()
 
       _chartParams.StageType = CInt(_panelObjects(239).V(0))
       _chartParams.StagesSpecType = CInt(_panelObjects(240).V(0))  'both rows and variables can be specified
@@ -65,30 +65,30 @@ Partial Friend NotInheritable Class XbarChartBuilder2
             ' The parsed index stands only if no factor is found; otherwise it is replaced by the
             ' factor's column number.
             _chartParams.KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(217).V(0))
-            ReDim _rowFactors(1)
-            Call ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _totalRuns, _rowFactors)
-            _factorCount = 0
-            If _totalRuns > 0 Then
-               _chartParams.KeepRowsCalcOneVar = _rowFactors(1).Var.VarNo
-               _chartParams.KeepRowsCalcOneVarFormat = _rowFactors(1).Var.Format
-               _chartParams.KeepRowsCalcOneVarDataType = _rowFactors(1).Var.DataType
+            ReDim _keepOneVarFactors(1)
+            Call ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _keepOneVarCount, _keepOneVarFactors)
+            _keepOneLastRow = 0
+            If _keepOneVarCount > 0 Then
+               _chartParams.KeepRowsCalcOneVar = _keepOneVarFactors(1).Var.VarNo
+               _chartParams.KeepRowsCalcOneVarFormat = _keepOneVarFactors(1).Var.Format
+               _chartParams.KeepRowsCalcOneVarDataType = _keepOneVarFactors(1).Var.DataType
                ' Stays 0 when no filter variable was given; otherwise the last filled row of that
-               ' column, bounded by _binCount.
-               _factorCount = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, _binCount)
+               ' column, bounded by _dataRowCount.
+               _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, _dataRowCount)
             End If
             _chartParams.KeepRowsCalcOneVal = CStr(_panelObjects(218).V(0))
          End If
          ' this removes rows whose value matches RemoveRowsCalcOneVal
          If _chartParams.CalcRows.Method = 5 Then
             _chartParams.RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(219).V(0))
-            ReDim _columnFactors(1)
-            Call ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _completedRuns, _columnFactors)
-            _replicateCount = 0
-            If _completedRuns > 0 Then
-               _chartParams.RemoveRowsCalcOneVar = _columnFactors(1).Var.VarNo
-               _chartParams.RemoveRowsCalcOneVarFormat = _columnFactors(1).Var.Format
-               _chartParams.RemoveRowsCalcOneVarDataType = _columnFactors(1).Var.DataType
-               _replicateCount = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, _binCount)
+            ReDim _removeOneVarFactors(1)
+            Call ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _removeOneVarCount, _removeOneVarFactors)
+            _removeOneLastRow = 0
+            If _removeOneVarCount > 0 Then
+               _chartParams.RemoveRowsCalcOneVar = _removeOneVarFactors(1).Var.VarNo
+               _chartParams.RemoveRowsCalcOneVarFormat = _removeOneVarFactors(1).Var.Format
+               _chartParams.RemoveRowsCalcOneVarDataType = _removeOneVarFactors(1).Var.DataType
+               _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, _dataRowCount)
             End If
             _chartParams.RemoveRowsCalcOneVal = CStr(_panelObjects(220).V(0))
          End If
@@ -103,24 +103,24 @@ Partial Friend NotInheritable Class XbarChartBuilder2
             Case 3 'Last N Actual
             Case 4 'One variable and one value
                _chartParams.CalcRows.RowKeepMethod = 1
-               _reportName = StringTable.ReadString(946769) & _rowFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, _rowFactors(1))
+               _reportName = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, _keepOneVarFactors(1))
             Case 5 'exactly one variable and one value
                _chartParams.CalcRows.RowKeepMethod = 1
-               _reportName = StringTable.ReadString(946769) & _columnFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, _columnFactors(1))
+               _reportName = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
          End Select
       Else
          ' 1 keeps the matching subgroups and 2 removes them, as the two blocks below show.
          _chartParams.CalcRows.RowKeepMethod = CInt(_panelObjects(241).V(0)) 'state whether we are keeping some subgroups or removing some subgroups
          If _chartParams.StagesSpecType = 0 Then
             _chartParams.StageVar = SpecParser.ParseSingleIndex(0, _panelObjects(227).V(0))
-            ReDim _interactionFactors(1)
-            Call ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _interactionCount, _interactionFactors)
-            _reportVersion = 0
-            If _interactionCount > 0 Then
-               _chartParams.StageVar = _interactionFactors(1).Var.VarNo
-               _chartParams.StageVarFormat = _interactionFactors(1).Var.Format
-               _chartParams.StageVarDataType = _interactionFactors(1).Var.DataType
-               _reportVersion = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, _binCount)
+            ReDim _stageVarFactors(1)
+            Call ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _stageVarCount, _stageVarFactors)
+            _stageLastRow = 0
+            If _stageVarCount > 0 Then
+               _chartParams.StageVar = _stageVarFactors(1).Var.VarNo
+               _chartParams.StageVarFormat = _stageVarFactors(1).Var.Format
+               _chartParams.StageVarDataType = _stageVarFactors(1).Var.DataType
+               _stageLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, _dataRowCount)
             End If
             ' Method 7 means stages come from the stage variable; any other StagesSpecType gives
             ' method 6.
@@ -133,33 +133,33 @@ Partial Friend NotInheritable Class XbarChartBuilder2
          _reportName = StringTable.ReadString(1280456)
          If _chartParams.CalcRows.RowKeepMethod = 1 Then
             _chartParams.KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(242).V(0))
-            ReDim _nestedFactors(1)
-            Call ProcDataHelpers.InitializeFactors(_panelObjects(242).V(0), 0, 0, _warningCount, _nestedFactors)
-            _nestedCount = 0
-            If _warningCount > 0 Then
-               _chartParams.KeepRowsCalcMultVar = _nestedFactors(1).Var.VarNo
-               _chartParams.KeepRowsCalcMultVarFormat = _nestedFactors(1).Var.Format
-               _chartParams.KeepRowsCalcMultVarDataType = _nestedFactors(1).Var.DataType
-               _nestedCount = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, _binCount)
+            ReDim _keepMultVarFactors(1)
+            Call ProcDataHelpers.InitializeFactors(_panelObjects(242).V(0), 0, 0, _keepMultVarCount, _keepMultVarFactors)
+            _keepMultLastRow = 0
+            If _keepMultVarCount > 0 Then
+               _chartParams.KeepRowsCalcMultVar = _keepMultVarFactors(1).Var.VarNo
+               _chartParams.KeepRowsCalcMultVarFormat = _keepMultVarFactors(1).Var.Format
+               _chartParams.KeepRowsCalcMultVarDataType = _keepMultVarFactors(1).Var.DataType
+               _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, _dataRowCount)
             End If
             _chartParams.KeepRowsCalcMultVal = CStr(_panelObjects(243).V(0))
 
-            _reportName = StringTable.ReadString(946769) & _nestedFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcMultVal, _nestedFactors(1))
+            _reportName = StringTable.ReadString(946769) & _keepMultVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcMultVal, _keepMultVarFactors(1))
          End If
 
          If _chartParams.CalcRows.RowKeepMethod = 2 Then
             _chartParams.RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(244).V(0))
-            ReDim _crossedFactors(1)
-            Call ProcDataHelpers.InitializeFactors(_panelObjects(244).V(0), 0, 0, _errorCount, _crossedFactors)
-            _crossedCount = 0
-            If _errorCount > 0 Then
-               _chartParams.RemoveRowsCalcMultVar = _crossedFactors(1).Var.VarNo
-               _chartParams.RemoveRowsCalcMultVarFormat = _crossedFactors(1).Var.Format
-               _chartParams.RemoveRowsCalcMultVarDataType = _crossedFactors(1).Var.DataType
-               _crossedCount = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, _binCount)
+            ReDim _removeMultVarFactors(1)
+            Call ProcDataHelpers.InitializeFactors(_panelObjects(244).V(0), 0, 0, _removeMultVarCount, _removeMultVarFactors)
+            _removeMultLastRow = 0
+            If _removeMultVarCount > 0 Then
+               _chartParams.RemoveRowsCalcMultVar = _removeMultVarFactors(1).Var.VarNo
+               _chartParams.RemoveRowsCalcMultVarFormat = _removeMultVarFactors(1).Var.Format
+               _chartParams.RemoveRowsCalcMultVarDataType = _removeMultVarFactors(1).Var.DataType
+               _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, _dataRowCount)
             End If
             _chartParams.RemoveRowsCalcMultVal = CStr(_panelObjects(245).V(0))
-            _reportName = StringTable.ReadString(946769) & _crossedFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcMultVal, _crossedFactors(1))
+            _reportName = StringTable.ReadString(946769) & _removeMultVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcMultVal, _removeMultVarFactors(1))
          End If
       End If
 
@@ -180,11 +180,11 @@ Partial Friend NotInheritable Class XbarChartBuilder2
 
       Call ChartHelpers.PollForCancel()
       ' Without stages a single fixed mean is read; with stages a range of values is read into
-      ' _effectValues, bounded by _binCount.
+      ' _effectValues, bounded by _dataRowCount.
       If _chartParams.StageType = 0 Then
          Call PanelValueReader.ReadPanelCell(33, 34, 35, _chartParams.FixedMeanInt, _chartParams.fixedxbar, _panelObjects)
       Else
-         Call PanelValueReader.ReadPanelRange(1, 33, 34, 35, _chartParams.FixedMeanInt, _effectValues, _binCount, _effectCount, _panelObjects)
+         Call PanelValueReader.ReadPanelRange(1, 33, 34, 35, _chartParams.FixedMeanInt, _effectValues, _dataRowCount, _effectCount, _panelObjects)
       End If
       ' Keeps the panel's fixed-mean setting, because the second pass overwrites FixedMeanInt with
       ' 1.
@@ -230,7 +230,7 @@ Partial Friend NotInheritable Class XbarChartBuilder2
       ' variables are added.
       ReDim _primaryFactors(3), _secondaryFactors(1)
       _chartParams.NumVars = 0
-      _binCount = ProcDataHelpers.GetNonEmptyRowCount() 'Reset Number of Rows
+      _dataRowCount = ProcDataHelpers.GetNonEmptyRowCount() 'Reset Number of Rows
       Call ChartHelpers.PollForCancel()
 
       ' ChartType was set to 0 above, so this block always runs in this routine.
@@ -239,15 +239,15 @@ Partial Friend NotInheritable Class XbarChartBuilder2
          If _predictorIndex >= 1 Then
             _chartParams.NumVars = 1
             _primaryFactors(1) = _secondaryFactors(1)
-            _seriesCount = _primaryFactors(1).Var.VarNo
-            ' Each data variable narrows _binCount to its own last filled row, so the row count
+            _sizeVar = _primaryFactors(1).Var.VarNo
+            ' Each data variable narrows _dataRowCount to its own last filled row, so the row count
             ' used afterwards is bounded by every variable chosen so far.
-            _binCount = ProcDataHelpers.FindLastFilledRow(_seriesCount, _binCount)
+            _dataRowCount = ProcDataHelpers.FindLastFilledRow(_sizeVar, _dataRowCount)
             Call ChartHelpers.PollForCancel()
          End If
 
 
-         If _seriesCount = 0 Then
+         If _sizeVar = 0 Then
             _errorMessage = StringTable.ReadString(949514)
             GoTo Errorexit
          End If
@@ -257,38 +257,38 @@ Partial Friend NotInheritable Class XbarChartBuilder2
       If _predictorIndex >= 1 Then
          _chartParams.NumVars = _chartParams.NumVars + 1
          _primaryFactors(_chartParams.NumVars) = _secondaryFactors(1)
-         _pointsBelow = _primaryFactors(_chartParams.NumVars).Var.VarNo
-         _binCount = ProcDataHelpers.FindLastFilledRow(_pointsBelow, _binCount)
+         _countVar = _primaryFactors(_chartParams.NumVars).Var.VarNo
+         _dataRowCount = ProcDataHelpers.FindLastFilledRow(_countVar, _dataRowCount)
          Call ChartHelpers.PollForCancel()
       End If
 
       ' The second variable is required as well; without it the routine stops here with a fatal
       ' message.
-      If _pointsBelow = 0 Then
+      If _countVar = 0 Then
          _errorMessage = StringTable.ReadString(949593)
          GoTo Errorexit
       End If
 
       ' _secondaryFactors(1) now holds the label variable and is copied into _primaryFactors
       ' further down, so no other InitializeFactors call may reuse _secondaryFactors before then.
-      Call ProcDataHelpers.InitializeFactors(_panelObjects(3).V(0), 0, 0, _pointsAbove, _secondaryFactors)
-      If _pointsAbove > 0 Then
+      Call ProcDataHelpers.InitializeFactors(_panelObjects(3).V(0), 0, 0, _labelVarCount, _secondaryFactors)
+      If _labelVarCount > 0 Then
          _chartParams.LabelVar = _secondaryFactors(1).Var.VarNo
          _chartParams.LabelVarFormat = _secondaryFactors(1).Var.Format
-         _histogramBins = ProcDataHelpers.FindLastFilledRow(_chartParams.LabelVar, _binCount)
+         _labelLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.LabelVar, _dataRowCount)
          Call ChartHelpers.PollForCancel()
       End If
 
 
       _chartParams.PointLabelVar = SpecParser.ParseSingleIndex(0, _panelObjects(228).V(0))
-      ReDim _errorFactors(1)
-      Call ProcDataHelpers.InitializeFactors(_panelObjects(228).V(0), 0, 0, _dfTotal, _errorFactors)
-      _dfError = 0
-      If _dfTotal > 0 Then
-         _chartParams.PointLabelVar = _errorFactors(1).Var.VarNo
-         _chartParams.PointLabelVarFormat = _errorFactors(1).Var.Format
-         _chartParams.PointLabelVarDataType = _errorFactors(1).Var.DataType
-         _dfError = ProcDataHelpers.FindLastFilledRow(_chartParams.PointLabelVar, _binCount)
+      ReDim _pointLabelVarFactors(1)
+      Call ProcDataHelpers.InitializeFactors(_panelObjects(228).V(0), 0, 0, _pointLabelVarCount, _pointLabelVarFactors)
+      _pointLabelLastRow = 0
+      If _pointLabelVarCount > 0 Then
+         _chartParams.PointLabelVar = _pointLabelVarFactors(1).Var.VarNo
+         _chartParams.PointLabelVarFormat = _pointLabelVarFactors(1).Var.Format
+         _chartParams.PointLabelVarDataType = _pointLabelVarFactors(1).Var.DataType
+         _pointLabelLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.PointLabelVar, _dataRowCount)
       End If
 
       If _chartParams.NumVars < 1 Then
@@ -319,7 +319,7 @@ Partial Friend NotInheritable Class XbarChartBuilder2
          _failCount = _chartParams.NumVars + 2
          _predictedCount = _failCount
          ReDim Preserve _primaryFactors(_failCount)
-         _primaryFactors(_failCount) = _errorFactors(1)
+         _primaryFactors(_failCount) = _pointLabelVarFactors(1)
 
       End If
       ' Index 0 of both arrays is a header entry; variables fill 1 to _failCount.
@@ -371,15 +371,15 @@ Partial Friend NotInheritable Class XbarChartBuilder2
       End If
 
 
-      _chartParams.NumRows = _binCount
+      _chartParams.NumRows = _dataRowCount
       _chartParams.RowStart = 1
       _chartParams.RowStop = _chartParams.NumRows
       ' 1 selects parametric charts and becomes 0; every other value becomes 2.
-      _trendCount = CInt(_panelObjects(39).V(0))
-      If _trendCount = 1 Then  '1 represents parameteric control charts
-         _trendCount = 0
+      ValuePrecision = CInt(_panelObjects(39).V(0))
+      If ValuePrecision = 1 Then  '1 represents parameteric control charts
+         ValuePrecision = 0
       Else
-         _trendCount = 2
+         ValuePrecision = 2
       End If
       Call AutoReportModule.ResetDocumentState(_heInput)
       Call InitPlots()
@@ -413,14 +413,14 @@ Partial Friend NotInheritable Class XbarChartBuilder2
       If _chartParams.StageType = 0 Then
          If _chartParams.CalcRows.Method = 4 Then
             _chartParams.KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(221).V(0))
-            ReDim _rowFactors(1)
-            Call ProcDataHelpers.InitializeFactors(_panelObjects(221).V(0), 0, 0, _totalRuns, _rowFactors)
-            _factorCount = 0
-            If _totalRuns > 0 Then
-               _chartParams.KeepRowsCalcOneVar = _rowFactors(1).Var.VarNo
-               _chartParams.KeepRowsCalcOneVarFormat = _rowFactors(1).Var.Format
-               _chartParams.KeepRowsCalcOneVarDataType = _rowFactors(1).Var.DataType
-               _factorCount = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, _binCount)
+            ReDim _keepOneVarFactors(1)
+            Call ProcDataHelpers.InitializeFactors(_panelObjects(221).V(0), 0, 0, _keepOneVarCount, _keepOneVarFactors)
+            _keepOneLastRow = 0
+            If _keepOneVarCount > 0 Then
+               _chartParams.KeepRowsCalcOneVar = _keepOneVarFactors(1).Var.VarNo
+               _chartParams.KeepRowsCalcOneVarFormat = _keepOneVarFactors(1).Var.Format
+               _chartParams.KeepRowsCalcOneVarDataType = _keepOneVarFactors(1).Var.DataType
+               _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcOneVar, _dataRowCount)
             End If
             _chartParams.KeepRowsCalcOneVal = CStr(_panelObjects(222).V(0))
          End If
@@ -428,14 +428,14 @@ Partial Friend NotInheritable Class XbarChartBuilder2
          If _chartParams.CalcRows.Method = 5 Then
 
             _chartParams.RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(223).V(0))
-            ReDim _columnFactors(1)
-            Call ProcDataHelpers.InitializeFactors(_panelObjects(223).V(0), 0, 0, _completedRuns, _columnFactors)
-            _replicateCount = 0
-            If _completedRuns > 0 Then
-               _chartParams.RemoveRowsCalcOneVar = _columnFactors(1).Var.VarNo
-               _chartParams.RemoveRowsCalcOneVarFormat = _columnFactors(1).Var.Format
-               _chartParams.RemoveRowsCalcOneVarDataType = _columnFactors(1).Var.DataType
-               _replicateCount = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, _binCount)
+            ReDim _removeOneVarFactors(1)
+            Call ProcDataHelpers.InitializeFactors(_panelObjects(223).V(0), 0, 0, _removeOneVarCount, _removeOneVarFactors)
+            _removeOneLastRow = 0
+            If _removeOneVarCount > 0 Then
+               _chartParams.RemoveRowsCalcOneVar = _removeOneVarFactors(1).Var.VarNo
+               _chartParams.RemoveRowsCalcOneVarFormat = _removeOneVarFactors(1).Var.Format
+               _chartParams.RemoveRowsCalcOneVarDataType = _removeOneVarFactors(1).Var.DataType
+               _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcOneVar, _dataRowCount)
             End If
             _chartParams.RemoveRowsCalcOneVal = CStr(_panelObjects(224).V(0))
          End If
@@ -445,24 +445,24 @@ Partial Friend NotInheritable Class XbarChartBuilder2
             Case 2 'First N Actual
             Case 3 'Last N Actual
             Case 4 'One variable and one value
-               _reportName = StringTable.ReadString(946769) & _rowFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, _rowFactors(1))
+               _reportName = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcOneVal, _keepOneVarFactors(1))
 
             Case 5 'exactly one variable and one value
-               _reportName = StringTable.ReadString(946769) & _columnFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, _columnFactors(1))
+               _reportName = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
 
          End Select
       Else
          _chartParams.CalcRows.RowKeepMethod = CInt(_panelObjects(246).V(0)) 'state whether we are keeping some subgroups or removing some subgroups
          If _chartParams.StagesSpecType = 0 Then
             _chartParams.StageVar = SpecParser.ParseSingleIndex(0, _panelObjects(227).V(0))
-            ReDim _interactionFactors(1)
-            Call ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _interactionCount, _interactionFactors)
-            _reportVersion = 0
-            If _interactionCount > 0 Then
-               _chartParams.StageVar = _interactionFactors(1).Var.VarNo
-               _chartParams.StageVarFormat = _interactionFactors(1).Var.Format
-               _chartParams.StageVarDataType = _interactionFactors(1).Var.DataType
-               _reportVersion = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, _binCount)
+            ReDim _stageVarFactors(1)
+            Call ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _stageVarCount, _stageVarFactors)
+            _stageLastRow = 0
+            If _stageVarCount > 0 Then
+               _chartParams.StageVar = _stageVarFactors(1).Var.VarNo
+               _chartParams.StageVarFormat = _stageVarFactors(1).Var.Format
+               _chartParams.StageVarDataType = _stageVarFactors(1).Var.DataType
+               _stageLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.StageVar, _dataRowCount)
             End If
             _chartParams.CalcRows.Method = 7
          Else
@@ -473,33 +473,33 @@ Partial Friend NotInheritable Class XbarChartBuilder2
 
          If _chartParams.CalcRows.RowKeepMethod = 1 Then
             _chartParams.KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(247).V(0))
-            ReDim _nestedFactors(1)
-            Call ProcDataHelpers.InitializeFactors(_panelObjects(247).V(0), 0, 0, _warningCount, _nestedFactors)
-            _nestedCount = 0
-            If _warningCount > 0 Then
-               _chartParams.KeepRowsCalcMultVar = _nestedFactors(1).Var.VarNo
-               _chartParams.KeepRowsCalcMultVarFormat = _nestedFactors(1).Var.Format
-               _chartParams.KeepRowsCalcMultVarDataType = _nestedFactors(1).Var.DataType
-               _nestedCount = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, _binCount)
+            ReDim _keepMultVarFactors(1)
+            Call ProcDataHelpers.InitializeFactors(_panelObjects(247).V(0), 0, 0, _keepMultVarCount, _keepMultVarFactors)
+            _keepMultLastRow = 0
+            If _keepMultVarCount > 0 Then
+               _chartParams.KeepRowsCalcMultVar = _keepMultVarFactors(1).Var.VarNo
+               _chartParams.KeepRowsCalcMultVarFormat = _keepMultVarFactors(1).Var.Format
+               _chartParams.KeepRowsCalcMultVarDataType = _keepMultVarFactors(1).Var.DataType
+               _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.KeepRowsCalcMultVar, _dataRowCount)
             End If
             _chartParams.KeepRowsCalcMultVal = CStr(_panelObjects(248).V(0))
-            _reportName = StringTable.ReadString(946769) & _nestedFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcMultVal, _nestedFactors(1))
+            _reportName = StringTable.ReadString(946769) & _keepMultVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_chartParams.KeepRowsCalcMultVal, _keepMultVarFactors(1))
 
          End If
 
          If _chartParams.CalcRows.RowKeepMethod = 2 Then
             _chartParams.RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(249).V(0))
-            ReDim _crossedFactors(1)
-            Call ProcDataHelpers.InitializeFactors(_panelObjects(249).V(0), 0, 0, _errorCount, _crossedFactors)
-            _crossedCount = 0
-            If _errorCount > 0 Then
-               _chartParams.RemoveRowsCalcMultVar = _crossedFactors(1).Var.VarNo
-               _chartParams.RemoveRowsCalcMultVarFormat = _crossedFactors(1).Var.Format
-               _chartParams.RemoveRowsCalcMultVarDataType = _crossedFactors(1).Var.DataType
-               _crossedCount = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, _binCount)
+            ReDim _removeMultVarFactors(1)
+            Call ProcDataHelpers.InitializeFactors(_panelObjects(249).V(0), 0, 0, _removeMultVarCount, _removeMultVarFactors)
+            _removeMultLastRow = 0
+            If _removeMultVarCount > 0 Then
+               _chartParams.RemoveRowsCalcMultVar = _removeMultVarFactors(1).Var.VarNo
+               _chartParams.RemoveRowsCalcMultVarFormat = _removeMultVarFactors(1).Var.Format
+               _chartParams.RemoveRowsCalcMultVarDataType = _removeMultVarFactors(1).Var.DataType
+               _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_chartParams.RemoveRowsCalcMultVar, _dataRowCount)
             End If
             _chartParams.RemoveRowsCalcMultVal = CStr(_panelObjects(250).V(0))
-            _reportName = StringTable.ReadString(946769) & _crossedFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcMultVal, _crossedFactors(1))
+            _reportName = StringTable.ReadString(946769) & _removeMultVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_chartParams.RemoveRowsCalcMultVal, _removeMultVarFactors(1))
          End If
       End If
 

@@ -44,12 +44,12 @@ Partial Friend NotInheritable Class XbarChartBuilder2
     Dim _baselineValue As Double
     Dim _gridDivisions As Integer
     Dim _thresholdValue As Double
-    Dim _outputPath As String
+    Dim _labelText As String
     Dim _selectedRow As Integer
-    Dim _leftMargin As Double
-    Dim _rightMargin As Double
-    Dim _topMargin As Integer
-    Dim _bottomMargin As Integer
+    Dim _sizeValue As Double
+    Dim _countValue As Double
+    Dim _missingCount As Integer
+    Dim _currentRow As Integer
     Dim _axisMinimum As Double
     Dim _axisMaximum As Double
     Dim _dataMean As Double
@@ -60,7 +60,7 @@ Partial Friend NotInheritable Class XbarChartBuilder2
     Dim _limitCount As Integer
     Dim _cycleCount As Integer
     Dim _runLength As Integer
-    Dim _trendCount As Integer
+    Dim ValuePrecision As Integer
     Dim _outlierCount As Integer
     Dim _passCount As Integer
     Dim _failCount As Integer
@@ -68,12 +68,12 @@ Partial Friend NotInheritable Class XbarChartBuilder2
     Dim _unstableCount As Integer
     Dim _shiftCount As Integer
     Dim _trendDirection As Integer
-    Dim _pointsAbove As Integer
-    Dim _pointsBelow As Integer
+    Dim _labelVarCount As Integer
+    Dim _countVar As Integer
     Dim _errorMessage As String
-    Dim _seriesCount As Integer
-    Dim _binCount As Integer
-    Dim _histogramBins As Integer
+    Dim _sizeVar As Integer
+    Dim _dataRowCount As Integer
+    Dim _labelLastRow As Integer
     Dim _levelCount As Integer
     Dim _lowerSpec As Double
     Dim _upperSpec As Double
@@ -151,44 +151,44 @@ Partial Friend NotInheritable Class XbarChartBuilder2
     Dim _minSampleSize As Integer
     Dim _maxSampleSize As Integer
     Dim _isComplete As Boolean
-    Dim _reportVersion As Integer
+    Dim _stageLastRow As Integer
     Dim _reportName As String
-    Dim _rowFactors() As Factors.FactorType
-    Dim _columnFactors() As Factors.FactorType
+    Dim _keepOneVarFactors() As Factors.FactorType
+    Dim _removeOneVarFactors() As Factors.FactorType
     Dim _blockFactors() As Factors.FactorType
     Dim _treatmentFactors() As Factors.FactorType
-    Dim _nestedFactors() As Factors.FactorType
-    Dim _crossedFactors() As Factors.FactorType
+    Dim _keepMultVarFactors() As Factors.FactorType
+    Dim _removeMultVarFactors() As Factors.FactorType
     Dim _covariateFactors() As Factors.FactorType
     Dim _randomFactors() As Factors.FactorType
-    Dim _factorCount As Integer
-    Dim _replicateCount As Integer
+    Dim _keepOneLastRow As Integer
+    Dim _removeOneLastRow As Integer
     Dim _blockCount As Integer
     Dim _treatmentCount As Integer
-    Dim _nestedCount As Integer
-    Dim _crossedCount As Integer
+    Dim _keepMultLastRow As Integer
+    Dim _removeMultLastRow As Integer
     Dim _covariateCount As Integer
     Dim _randomCount As Integer
-    Dim _totalRuns As Integer
-    Dim _completedRuns As Integer
+    Dim _keepOneVarCount As Integer
+    Dim _removeOneVarCount As Integer
     Dim _failedRuns As Integer
     Dim _skippedRuns As Integer
-    Dim _warningCount As Integer
-    Dim _errorCount As Integer
+    Dim _keepMultVarCount As Integer
+    Dim _removeMultVarCount As Integer
     Dim _infoCount As Integer
     Dim _noteCount As Integer
-    Dim _interactionFactors() As Factors.FactorType
-    Dim _interactionCount As Integer
+    Dim _stageVarFactors() As Factors.FactorType
+    Dim _stageVarCount As Integer
     Dim _effectValues() As Double
     Dim _effectCount As Integer
     Dim _errorTermCount As Integer
-    Dim _errorFactors() As Factors.FactorType
-    Dim _dfTotal As Integer
-    Dim _dfError As Integer
+    Dim _pointLabelVarFactors() As Factors.FactorType
+    Dim _pointLabelVarCount As Integer
+    Dim _pointLabelLastRow As Integer
     Dim _anovaRowNames() As String
     Dim _anovaColumnNames() As String
     Dim _anovaTableCount As Integer
-    Dim _showResiduals As Boolean
+    Dim _includeRow As Boolean
     Dim _residualValues() As Double
     Dim _residualLabels() As Object
     Dim _residualCount As Integer
