@@ -46,7 +46,7 @@ Partial Friend NotInheritable Class XbarChartBuilder3
         _parms.PlotSubtitle = CStr(_panelObjects(37).V(0))
         ' This is only an upper bound for the FindLastFilledRow calls in the row-selection code.
         ' It is fetched again at 236 before the X and Y columns narrow it.
-        _precision = ProcDataHelpers.GetNonEmptyRowCount()
+        _dataRowCount = ProcDataHelpers.GetNonEmptyRowCount()
         _parms.StageType = _panelObjects(239).V(0)
         _parms.StagesSpecType = _panelObjects(240).V(0)
         ' StageType 0 selects rows by a keep/remove method. Any other value uses stages:
@@ -66,17 +66,17 @@ Partial Friend NotInheritable Class XbarChartBuilder3
 
                 ' Index 1 holds the single variable parsed from the spec, and index 0 is not read
                 ' here.
-                _factorsC = New Factors.FactorType(1) {}
-                ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _binWidth, _factorsC)
-                _rowStart = 0
+                _keepOneVarFactors = New Factors.FactorType(1) {}
+                ProcDataHelpers.InitializeFactors(_panelObjects(217).V(0), 0, 0, _keepOneVarCount, _keepOneVarFactors)
+                _keepOneLastRow = 0
                 ' Only when the spec resolved to a variable does the resolved number, format and
                 ' type replace the index from ParseSingleIndex. The matching last filled row is
                 ' then looked up.
-                If _binWidth > 0 Then
-                    _parms.KeepRowsCalcOneVar = _factorsC(1).Var.VarNo
-                    _parms.KeepRowsCalcOneVarFormat = _factorsC(1).Var.Format
-                    _parms.KeepRowsCalcOneVarDataType = _factorsC(1).Var.DataType
-                    _rowStart = ProcDataHelpers.FindLastFilledRow(_parms.KeepRowsCalcOneVar, _precision)
+                If _keepOneVarCount > 0 Then
+                    _parms.KeepRowsCalcOneVar = _keepOneVarFactors(1).Var.VarNo
+                    _parms.KeepRowsCalcOneVarFormat = _keepOneVarFactors(1).Var.Format
+                    _parms.KeepRowsCalcOneVarDataType = _keepOneVarFactors(1).Var.DataType
+                    _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_parms.KeepRowsCalcOneVar, _dataRowCount)
                 End If
 
                 _parms.KeepRowsCalcOneVal = CStr(_panelObjects(218).V(0))
@@ -87,14 +87,14 @@ Partial Friend NotInheritable Class XbarChartBuilder3
                     .RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(219).V(0)) ' RemoveRowsCalcOneVar
                 End With
 
-                _factorsD = New Factors.FactorType(1) {}
-                ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _tickIndex, _factorsD)
-                _rowEnd = 0
-                If _tickIndex > 0 Then
-                    _parms.RemoveRowsCalcOneVar = _factorsD(1).Var.VarNo
-                    _parms.RemoveRowsCalcOneVarFormat = _factorsD(1).Var.Format
-                    _parms.RemoveRowsCalcOneVarDataType = _factorsD(1).Var.DataType
-                    _rowEnd = ProcDataHelpers.FindLastFilledRow(_parms.RemoveRowsCalcOneVar, _precision)
+                _removeOneVarFactors = New Factors.FactorType(1) {}
+                ProcDataHelpers.InitializeFactors(_panelObjects(219).V(0), 0, 0, _removeOneVarCount, _removeOneVarFactors)
+                _removeOneLastRow = 0
+                If _removeOneVarCount > 0 Then
+                    _parms.RemoveRowsCalcOneVar = _removeOneVarFactors(1).Var.VarNo
+                    _parms.RemoveRowsCalcOneVarFormat = _removeOneVarFactors(1).Var.Format
+                    _parms.RemoveRowsCalcOneVarDataType = _removeOneVarFactors(1).Var.DataType
+                    _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_parms.RemoveRowsCalcOneVar, _dataRowCount)
                 End If
 
                 _parms.RemoveRowsCalcOneVal = CStr(_panelObjects(220).V(0))
@@ -116,12 +116,12 @@ Partial Friend NotInheritable Class XbarChartBuilder3
                 Case 4
                     'vals
                     _parms.CalcRows.RowKeepMethod = 1
-                    _userNote = StringTable.ReadString(946769) & _factorsC(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parms.KeepRowsCalcOneVal, _factorsC(1))
+                    _userNote = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parms.KeepRowsCalcOneVal, _keepOneVarFactors(1))
 
                 Case 5
                     'vals
                     _parms.CalcRows.RowKeepMethod = 1
-                    _userNote = StringTable.ReadString(946769) & _factorsD(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parms.RemoveRowsCalcOneVal, _factorsD(1))
+                    _userNote = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parms.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
                 Case Else
                     'cascade rows
             End Select
@@ -133,14 +133,14 @@ Partial Friend NotInheritable Class XbarChartBuilder3
                 With _parms
                     .StageVar = SpecParser.ParseSingleIndex(0, _panelObjects(227).V(0)) '.StageVar
                 End With
-                _factorsK = New Factors.FactorType(1) {}
-                ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _markerIndex, _factorsK)
-                _retryCount = 0
-                If _markerIndex > 0 Then
-                    _parms.StageVar = _factorsK(1).Var.VarNo
-                    _parms.StageVarFormat = _factorsK(1).Var.Format
-                    _parms.StageVarDataType = _factorsK(1).Var.DataType
-                    _retryCount = ProcDataHelpers.FindLastFilledRow(_parms.StageVar, _precision)
+                _stageVarFactors = New Factors.FactorType(1) {}
+                ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _stageVarCount, _stageVarFactors)
+                _stageLastRow = 0
+                If _stageVarCount > 0 Then
+                    _parms.StageVar = _stageVarFactors(1).Var.VarNo
+                    _parms.StageVarFormat = _stageVarFactors(1).Var.Format
+                    _parms.StageVarDataType = _stageVarFactors(1).Var.DataType
+                    _stageLastRow = ProcDataHelpers.FindLastFilledRow(_parms.StageVar, _dataRowCount)
                 End If
                 _parms.CalcRows.Method = 7
             Else
@@ -153,36 +153,36 @@ Partial Friend NotInheritable Class XbarChartBuilder3
                     .KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(242).V(0)) ' KeepRowsCalcMultVar
                 End With
 
-                _factorsG = New Factors.FactorType(1) {}
-                ProcDataHelpers.InitializeFactors(_panelObjects(242).V(0), 0, 0, _cellCount, _factorsG)
-                _stripIndex = 0
-                If _cellCount > 0 Then
-                    _parms.KeepRowsCalcMultVar = _factorsG(1).Var.VarNo
-                    _parms.KeepRowsCalcMultVarFormat = _factorsG(1).Var.Format
-                    _parms.KeepRowsCalcMultVarDataType = _factorsG(1).Var.DataType
-                    _stripIndex = ProcDataHelpers.FindLastFilledRow(_parms.KeepRowsCalcMultVar, _precision)
+                _keepMultVarFactors = New Factors.FactorType(1) {}
+                ProcDataHelpers.InitializeFactors(_panelObjects(242).V(0), 0, 0, _keepMultVarCount, _keepMultVarFactors)
+                _keepMultLastRow = 0
+                If _keepMultVarCount > 0 Then
+                    _parms.KeepRowsCalcMultVar = _keepMultVarFactors(1).Var.VarNo
+                    _parms.KeepRowsCalcMultVarFormat = _keepMultVarFactors(1).Var.Format
+                    _parms.KeepRowsCalcMultVarDataType = _keepMultVarFactors(1).Var.DataType
+                    _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_parms.KeepRowsCalcMultVar, _dataRowCount)
                 End If
 
                 _parms.KeepRowsCalcMultVal = CStr(_panelObjects(243).V(0))
-                _userNote = StringTable.ReadString(946769) & _factorsG(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parms.KeepRowsCalcMultVal, _factorsG(1))
+                _userNote = StringTable.ReadString(946769) & _keepMultVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parms.KeepRowsCalcMultVal, _keepMultVarFactors(1))
             End If
             If _parms.CalcRows.RowKeepMethod = 2 Then
                 With _parms
                     .RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(244).V(0)) ' RemoveRowsCalcMultVar
                 End With
 
-                _factorsH = New Factors.FactorType(1) {}
-                ProcDataHelpers.InitializeFactors(_panelObjects(244).V(0), 0, 0, _rowOffset, _factorsH)
-                _stripCount = 0
-                If _rowOffset > 0 Then
-                    _parms.RemoveRowsCalcMultVar = _factorsH(1).Var.VarNo
-                    _parms.RemoveRowsCalcMultVarFormat = _factorsH(1).Var.Format
-                    _parms.RemoveRowsCalcMultVarDataType = _factorsH(1).Var.DataType
-                    _stripCount = ProcDataHelpers.FindLastFilledRow(_parms.RemoveRowsCalcMultVar, _precision)
+                _removeMultVarFactors = New Factors.FactorType(1) {}
+                ProcDataHelpers.InitializeFactors(_panelObjects(244).V(0), 0, 0, _removeMultVarCount, _removeMultVarFactors)
+                _removeMultLastRow = 0
+                If _removeMultVarCount > 0 Then
+                    _parms.RemoveRowsCalcMultVar = _removeMultVarFactors(1).Var.VarNo
+                    _parms.RemoveRowsCalcMultVarFormat = _removeMultVarFactors(1).Var.Format
+                    _parms.RemoveRowsCalcMultVarDataType = _removeMultVarFactors(1).Var.DataType
+                    _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_parms.RemoveRowsCalcMultVar, _dataRowCount)
                 End If
 
                 _parms.RemoveRowsCalcMultVal = CStr(_panelObjects(245).V(0))
-                _userNote = StringTable.ReadString(946769) & _factorsH(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parms.RemoveRowsCalcMultVal, _factorsH(1))
+                _userNote = StringTable.ReadString(946769) & _removeMultVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parms.RemoveRowsCalcMultVal, _removeMultVarFactors(1))
             End If
 
         End If
@@ -216,7 +216,7 @@ L0:     ' get other plot parms
         If _parms.StageType = 0 Then
             PanelValueReader.ReadPanelCell(33, 34, 35, _parms.FixedMeanInt, _parms.fixedxbar, _panelObjects)
         Else
-            PanelValueReader.ReadPanelRange(1, 33, 34, 35, _parms.FixedMeanInt, _markerValues, _precision, _passCount, _panelObjects)
+            PanelValueReader.ReadPanelRange(1, 33, 34, 35, _parms.FixedMeanInt, _markerValues, _dataRowCount, _passCount, _panelObjects)
         End If
         ' The panel's fixed-mean setting is saved here because the second pass at 528 overwrites
         ' FixedMeanInt with 1; read _failCount, not FixedMeanInt, for the user's original choice.
@@ -264,7 +264,7 @@ L0:     ' get other plot parms
 
         _parms.NumVars = 0
 
-        _precision = ProcDataHelpers.GetNonEmptyRowCount()
+        _dataRowCount = ProcDataHelpers.GetNonEmptyRowCount()
 
         ChartHelpers.PollForCancel()
 
@@ -278,7 +278,7 @@ L0:     ' get other plot parms
                 _parms.NumVars = 1
                 _factorsA(1) = _factorsB(1)
                 _axisMode = _factorsA(1).Var.VarNo
-                _precision = ProcDataHelpers.FindLastFilledRow(_axisMode, _precision)
+                _dataRowCount = ProcDataHelpers.FindLastFilledRow(_axisMode, _dataRowCount)
 
                 ChartHelpers.PollForCancel()
             End If
@@ -299,7 +299,7 @@ L0:     ' get other plot parms
             _factorsA(_parms.NumVars) = _factorsB(1)
 
             _runLength = _factorsA(_parms.NumVars).Var.VarNo
-            _precision = ProcDataHelpers.FindLastFilledRow(_runLength, _precision)
+            _dataRowCount = ProcDataHelpers.FindLastFilledRow(_runLength, _dataRowCount)
 
             ChartHelpers.PollForCancel()
 
@@ -310,12 +310,12 @@ L0:     ' get other plot parms
             GoTo L4
         End If
 
-        ProcDataHelpers.InitializeFactors(_panelObjects(3).V(0), 0, 0, _ruleIndex, _factorsB)
+        ProcDataHelpers.InitializeFactors(_panelObjects(3).V(0), 0, 0, _labelVarCount, _factorsB)
 
-        If _ruleIndex > 0 Then
+        If _labelVarCount > 0 Then
             _parms.LabelVar = _factorsB(1).Var.VarNo
             _parms.LabelVarFormat = _factorsB(1).Var.Format
-            _flagBits = ProcDataHelpers.FindLastFilledRow(_parms.LabelVar, _precision)
+            _labelLastRow = ProcDataHelpers.FindLastFilledRow(_parms.LabelVar, _dataRowCount)
 
             ChartHelpers.PollForCancel()
 
@@ -325,14 +325,14 @@ L0:     ' get other plot parms
             .PointLabelVar = SpecParser.ParseSingleIndex(0, _panelObjects(228).V(0)) '.HoverLabel
         End With
 
-        _factorsL = New Factors.FactorType(1) {}
-        ProcDataHelpers.InitializeFactors(_panelObjects(228).V(0), 0, 0, _exportMode, _factorsL)
-        _exportCount = 0
-        If _exportMode > 0 Then
-            _parms.PointLabelVar = _factorsL(1).Var.VarNo
-            _parms.PointLabelVarFormat = _factorsL(1).Var.Format
-            _parms.PointLabelVarDataType = _factorsL(1).Var.DataType
-            _exportCount = ProcDataHelpers.FindLastFilledRow(_parms.PointLabelVar, _precision)
+        _pointLabelVarFactors = New Factors.FactorType(1) {}
+        ProcDataHelpers.InitializeFactors(_panelObjects(228).V(0), 0, 0, _pointLabelVarCount, _pointLabelVarFactors)
+        _pointLabelLastRow = 0
+        If _pointLabelVarCount > 0 Then
+            _parms.PointLabelVar = _pointLabelVarFactors(1).Var.VarNo
+            _parms.PointLabelVarFormat = _pointLabelVarFactors(1).Var.Format
+            _parms.PointLabelVarDataType = _pointLabelVarFactors(1).Var.DataType
+            _pointLabelLastRow = ProcDataHelpers.FindLastFilledRow(_parms.PointLabelVar, _dataRowCount)
         End If
 
 
@@ -368,7 +368,7 @@ L0:     ' get other plot parms
             _hatchStyle = _parms.NumVars + 2
             _viewportX = _hatchStyle
             ReDim Preserve _factorsA(_hatchStyle)
-            _factorsA(_hatchStyle) = _factorsL(1)
+            _factorsA(_hatchStyle) = _pointLabelVarFactors(1)
         End If
 
         ' These arrays are sized to the highest slot. Index 0 is a heading entry (string 904914,
@@ -419,17 +419,17 @@ L0:     ' get other plot parms
             End If
         End If
         '
-        _parms.NumRows = _precision
+        _parms.NumRows = _dataRowCount
         _parms.RowStart = 1
         _parms.RowStop = _parms.NumRows
         ' get data and select rows
-        _rulerWidth = _panelObjects(39).V(0) ' remove rows containing missing Y data
+        _missingRowsSetting = _panelObjects(39).V(0) ' remove rows containing missing Y data
         ' A panel value of 1 maps to Delete_Rows_All_Variables. Any other value maps to
         ' Delete_Rows_Only_In_Selected_Variables.
-        If _rulerWidth = 1 Then
-            _rulerWidth = Enums._MissingRowsSettings.Delete_Rows_All_Variables
+        If _missingRowsSetting = 1 Then
+            _missingRowsSetting = Enums._MissingRowsSettings.Delete_Rows_All_Variables
         Else
-            _rulerWidth = Enums._MissingRowsSettings.Delete_Rows_Only_In_Selected_Variables
+            _missingRowsSetting = Enums._MissingRowsSettings.Delete_Rows_Only_In_Selected_Variables
         End If
 
         AutoReportModule.ResetDocumentState(_headerInfo)
@@ -468,14 +468,14 @@ L0:     ' get other plot parms
                     .KeepRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(221).V(0)) ' KeepRowsCalcOneVar
                 End With
 
-                _factorsC = New Factors.FactorType(1) {}
-                ProcDataHelpers.InitializeFactors(_panelObjects(221).V(0), 0, 0, _binWidth, _factorsC)
-                _rowStart = 0
-                If _binWidth > 0 Then
-                    _parms.KeepRowsCalcOneVar = _factorsC(1).Var.VarNo
-                    _parms.KeepRowsCalcOneVarFormat = _factorsC(1).Var.Format
-                    _parms.KeepRowsCalcOneVarDataType = _factorsC(1).Var.DataType
-                    _rowStart = ProcDataHelpers.FindLastFilledRow(_parms.KeepRowsCalcOneVar, _precision)
+                _keepOneVarFactors = New Factors.FactorType(1) {}
+                ProcDataHelpers.InitializeFactors(_panelObjects(221).V(0), 0, 0, _keepOneVarCount, _keepOneVarFactors)
+                _keepOneLastRow = 0
+                If _keepOneVarCount > 0 Then
+                    _parms.KeepRowsCalcOneVar = _keepOneVarFactors(1).Var.VarNo
+                    _parms.KeepRowsCalcOneVarFormat = _keepOneVarFactors(1).Var.Format
+                    _parms.KeepRowsCalcOneVarDataType = _keepOneVarFactors(1).Var.DataType
+                    _keepOneLastRow = ProcDataHelpers.FindLastFilledRow(_parms.KeepRowsCalcOneVar, _dataRowCount)
                 End If
 
                 _parms.KeepRowsCalcOneVal = CStr(_panelObjects(222).V(0))
@@ -485,14 +485,14 @@ L0:     ' get other plot parms
                     .RemoveRowsCalcOneVar = SpecParser.ParseSingleIndex(0, _panelObjects(223).V(0)) ' RemoveRowsCalcOneVar
                 End With
 
-                _factorsD = New Factors.FactorType(1) {}
-                ProcDataHelpers.InitializeFactors(_panelObjects(223).V(0), 0, 0, _tickIndex, _factorsD)
-                _rowEnd = 0
-                If _tickIndex > 0 Then
-                    _parms.RemoveRowsCalcOneVar = _factorsD(1).Var.VarNo
-                    _parms.RemoveRowsCalcOneVarFormat = _factorsD(1).Var.Format
-                    _parms.RemoveRowsCalcOneVarDataType = _factorsD(1).Var.DataType
-                    _rowEnd = ProcDataHelpers.FindLastFilledRow(_parms.RemoveRowsCalcOneVar, _precision)
+                _removeOneVarFactors = New Factors.FactorType(1) {}
+                ProcDataHelpers.InitializeFactors(_panelObjects(223).V(0), 0, 0, _removeOneVarCount, _removeOneVarFactors)
+                _removeOneLastRow = 0
+                If _removeOneVarCount > 0 Then
+                    _parms.RemoveRowsCalcOneVar = _removeOneVarFactors(1).Var.VarNo
+                    _parms.RemoveRowsCalcOneVarFormat = _removeOneVarFactors(1).Var.Format
+                    _parms.RemoveRowsCalcOneVarDataType = _removeOneVarFactors(1).Var.DataType
+                    _removeOneLastRow = ProcDataHelpers.FindLastFilledRow(_parms.RemoveRowsCalcOneVar, _dataRowCount)
                 End If
 
                 _parms.RemoveRowsCalcOneVal = CStr(_panelObjects(224).V(0))
@@ -514,12 +514,12 @@ L0:     ' get other plot parms
                 Case 4
                     'vals
 
-                    _userNote = StringTable.ReadString(946769) & _factorsC(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parms.KeepRowsCalcOneVal, _factorsC(1))
+                    _userNote = StringTable.ReadString(946769) & _keepOneVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parms.KeepRowsCalcOneVal, _keepOneVarFactors(1))
 
                 Case 5
                     'vals
 
-                    _userNote = StringTable.ReadString(946769) & _factorsD(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parms.RemoveRowsCalcOneVal, _factorsD(1))
+                    _userNote = StringTable.ReadString(946769) & _removeOneVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parms.RemoveRowsCalcOneVal, _removeOneVarFactors(1))
                 Case Else
                     'cascade rows
             End Select
@@ -529,14 +529,14 @@ L0:     ' get other plot parms
                 With _parms
                     .StageVar = SpecParser.ParseSingleIndex(0, _panelObjects(227).V(0)) '.StageVar
                 End With
-                _factorsK = New Factors.FactorType(1) {}
-                ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _markerIndex, _factorsK)
-                _retryCount = 0
-                If _markerIndex > 0 Then
-                    _parms.StageVar = _factorsK(1).Var.VarNo
-                    _parms.StageVarFormat = _factorsK(1).Var.Format
-                    _parms.StageVarDataType = _factorsK(1).Var.DataType
-                    _retryCount = ProcDataHelpers.FindLastFilledRow(_parms.StageVar, _precision)
+                _stageVarFactors = New Factors.FactorType(1) {}
+                ProcDataHelpers.InitializeFactors(_panelObjects(227).V(0), 0, 0, _stageVarCount, _stageVarFactors)
+                _stageLastRow = 0
+                If _stageVarCount > 0 Then
+                    _parms.StageVar = _stageVarFactors(1).Var.VarNo
+                    _parms.StageVarFormat = _stageVarFactors(1).Var.Format
+                    _parms.StageVarDataType = _stageVarFactors(1).Var.DataType
+                    _stageLastRow = ProcDataHelpers.FindLastFilledRow(_parms.StageVar, _dataRowCount)
                 End If
                 _parms.CalcRows.Method = 7
             Else
@@ -548,36 +548,36 @@ L0:     ' get other plot parms
                     .KeepRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(247).V(0)) ' KeepRowsCalcMultVar
                 End With
 
-                _factorsG = New Factors.FactorType(1) {}
-                ProcDataHelpers.InitializeFactors(_panelObjects(247).V(0), 0, 0, _cellCount, _factorsG)
-                _stripIndex = 0
-                If _cellCount > 0 Then
-                    _parms.KeepRowsCalcMultVar = _factorsG(1).Var.VarNo
-                    _parms.KeepRowsCalcMultVarFormat = _factorsG(1).Var.Format
-                    _parms.KeepRowsCalcMultVarDataType = _factorsG(1).Var.DataType
-                    _stripIndex = ProcDataHelpers.FindLastFilledRow(_parms.KeepRowsCalcMultVar, _precision)
+                _keepMultVarFactors = New Factors.FactorType(1) {}
+                ProcDataHelpers.InitializeFactors(_panelObjects(247).V(0), 0, 0, _keepMultVarCount, _keepMultVarFactors)
+                _keepMultLastRow = 0
+                If _keepMultVarCount > 0 Then
+                    _parms.KeepRowsCalcMultVar = _keepMultVarFactors(1).Var.VarNo
+                    _parms.KeepRowsCalcMultVarFormat = _keepMultVarFactors(1).Var.Format
+                    _parms.KeepRowsCalcMultVarDataType = _keepMultVarFactors(1).Var.DataType
+                    _keepMultLastRow = ProcDataHelpers.FindLastFilledRow(_parms.KeepRowsCalcMultVar, _dataRowCount)
                 End If
 
                 _parms.KeepRowsCalcMultVal = CStr(_panelObjects(248).V(0))
-                _userNote = StringTable.ReadString(946769) & _factorsG(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parms.KeepRowsCalcMultVal, _factorsG(1))
+                _userNote = StringTable.ReadString(946769) & _keepMultVarFactors(1).VarNameLabel & StringTable.ReadString(946784) & ProcDataHelpers.FormatValue(_parms.KeepRowsCalcMultVal, _keepMultVarFactors(1))
             End If
             If _parms.CalcRows.RowKeepMethod = 2 Then
                 With _parms
                     .RemoveRowsCalcMultVar = SpecParser.ParseSingleIndex(0, _panelObjects(249).V(0)) ' RemoveRowsCalcMultVar
                 End With
 
-                _factorsH = New Factors.FactorType(1) {}
-                ProcDataHelpers.InitializeFactors(_panelObjects(249).V(0), 0, 0, _rowOffset, _factorsH)
-                _stripCount = 0
-                If _rowOffset > 0 Then
-                    _parms.RemoveRowsCalcMultVar = _factorsH(1).Var.VarNo
-                    _parms.RemoveRowsCalcMultVarFormat = _factorsH(1).Var.Format
-                    _parms.RemoveRowsCalcMultVarDataType = _factorsH(1).Var.DataType
-                    _stripCount = ProcDataHelpers.FindLastFilledRow(_parms.RemoveRowsCalcMultVar, _precision)
+                _removeMultVarFactors = New Factors.FactorType(1) {}
+                ProcDataHelpers.InitializeFactors(_panelObjects(249).V(0), 0, 0, _removeMultVarCount, _removeMultVarFactors)
+                _removeMultLastRow = 0
+                If _removeMultVarCount > 0 Then
+                    _parms.RemoveRowsCalcMultVar = _removeMultVarFactors(1).Var.VarNo
+                    _parms.RemoveRowsCalcMultVarFormat = _removeMultVarFactors(1).Var.Format
+                    _parms.RemoveRowsCalcMultVarDataType = _removeMultVarFactors(1).Var.DataType
+                    _removeMultLastRow = ProcDataHelpers.FindLastFilledRow(_parms.RemoveRowsCalcMultVar, _dataRowCount)
                 End If
 
                 _parms.RemoveRowsCalcMultVal = CStr(_panelObjects(250).V(0))
-                _userNote = StringTable.ReadString(946769) & _factorsH(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parms.RemoveRowsCalcMultVal, _factorsH(1))
+                _userNote = StringTable.ReadString(946769) & _removeMultVarFactors(1).VarNameLabel & StringTable.ReadString(946801) & ProcDataHelpers.FormatValue(_parms.RemoveRowsCalcMultVal, _removeMultVarFactors(1))
             End If
         End If
 L1:     ' calculate limits and find outliers

@@ -147,7 +147,7 @@ Namespace Reporting
                             If _parms.PointLabelVar > 0 Then
                                 _footerText = CStr(_tagItems(_parms.PointLabelVar))
                                 If _footerText > "" Then
-                                    _exportPaths(_parms.obscount) = ProcDataHelpers.FormatValue(_footerText, _factorsL(1))
+                                    _exportPaths(_parms.obscount) = ProcDataHelpers.FormatValue(_footerText, _pointLabelVarFactors(1))
                                 Else
                                     _exportPaths(_parms.obscount) = ""
                                 End If

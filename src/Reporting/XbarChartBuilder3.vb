@@ -62,7 +62,7 @@ Partial Friend NotInheritable Class XbarChartBuilder3
 	Private _fontSize As Integer
 	Private _legendPosition As Integer
 	Private _dataSource As Integer
-	Private _rulerWidth As Integer
+	Private _missingRowsSetting As Integer
 	Private _rulerCount As Integer
 	Private _gridLines As Integer
 	Private _hatchStyle As Integer
@@ -70,12 +70,12 @@ Partial Friend NotInheritable Class XbarChartBuilder3
 	Private _outlierCount As Integer
 	Private _sortOrder As Integer
 	Private _filterMode As Integer
-	Private _ruleIndex As Integer
+	Private _labelVarCount As Integer
 	Private _runLength As Integer
 	Private _formError As String
 	Private _axisMode As Integer
-	Private _precision As Integer
-	Private _flagBits As Integer
+	Private _dataRowCount As Integer
+	Private _labelLastRow As Integer
 	Private _scaleMode As Integer
 	Private _xMinimum As Double
 	Private _xMaximum As Double
@@ -150,41 +150,41 @@ Partial Friend NotInheritable Class XbarChartBuilder3
 	Private _loadStatus As Integer
 	Private _errorCode As Integer
 	Private _isDirty As Boolean
-	Private _retryCount As Integer
+	Private _stageLastRow As Integer
 	Private _userNote As String
 	
-	Private _factorsC() As Factors.FactorType
-	Private _factorsD() As Factors.FactorType
+	Private _keepOneVarFactors() As Factors.FactorType
+	Private _removeOneVarFactors() As Factors.FactorType
 	Private _factorsE() As Factors.FactorType
 	Private _factorsF() As Factors.FactorType
-	Private _factorsG() As Factors.FactorType
-	Private _factorsH() As Factors.FactorType
+	Private _keepMultVarFactors() As Factors.FactorType
+	Private _removeMultVarFactors() As Factors.FactorType
 	Private _factorsI() As Factors.FactorType
 	Private _factorsJ() As Factors.FactorType
-	Private _rowStart As Integer
-	Private _rowEnd As Integer
+	Private _keepOneLastRow As Integer
+	Private _removeOneLastRow As Integer
 	Private _colStart As Integer
 	Private _colEnd As Integer
-	Private _stripIndex As Integer
-	Private _stripCount As Integer
+	Private _keepMultLastRow As Integer
+	Private _removeMultLastRow As Integer
 	Private _binCount As Integer
 	Private _binIndex As Integer
-	Private _binWidth As Integer
-	Private _tickIndex As Integer
+	Private _keepOneVarCount As Integer
+	Private _removeOneVarCount As Integer
 	Private _labelIndex As Integer
 	Private _cellIndex As Integer
-	Private _cellCount As Integer
-	Private _rowOffset As Integer
+	Private _keepMultVarCount As Integer
+	Private _removeMultVarCount As Integer
 	Private _columnOffset As Integer
 	Private _pageCount As Integer
-	Private _factorsK() As Factors.FactorType
-	Private _markerIndex As Integer
+	Private _stageVarFactors() As Factors.FactorType
+	Private _stageVarCount As Integer
 	Private _markerValues() As Double
 	Private _passCount As Integer
 	Private _failCount As Integer
-	Private _factorsL() As Factors.FactorType
-	Private _exportMode As Integer
-	Private _exportCount As Integer
+	Private _pointLabelVarFactors() As Factors.FactorType
+	Private _pointLabelVarCount As Integer
+	Private _pointLabelLastRow As Integer
 	Private _exportNames() As String
 	Private _exportPaths() As String
 	Private _sortKey As Integer
