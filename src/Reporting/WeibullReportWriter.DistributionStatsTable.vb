@@ -34,26 +34,26 @@ Namespace Reporting
                 ' RowValues(0) stays Nothing; slots 1 to 5 hold the wPP value, wMLE value, SE,
                 ' lower and upper limit, matching the five value columns.
                 If Dataset.Rank8 < 1 Then
-                    AutoReportModule.AppendValues(_shapeRowLabel, 0, RowValues(1), Alignment, RowValues(2), Alignment, RowValues(3), Alignment, RowValues(4), Alignment, RowValues(5), Alignment, CurrentHeType, "", 0)
+                    AutoReportModule.AppendValues(_shapeRowLabel, 0, RowValues(1), ValuePrecision, RowValues(2), ValuePrecision, RowValues(3), ValuePrecision, RowValues(4), ValuePrecision, RowValues(5), ValuePrecision, CurrentHeType, "", 0)
                 Else
                     Select Case Dataset.FirstRow
                         Case 1, 2
-                            AutoReportModule.AppendValues(_shapeRowLabel, 0, RowValues(1), Alignment, RowValues(2), Alignment, RowValues(3), Alignment, RowValues(4), Alignment, RowValues(5), Alignment, CurrentHeType, "", 0)
+                            AutoReportModule.AppendValues(_shapeRowLabel, 0, RowValues(1), ValuePrecision, RowValues(2), ValuePrecision, RowValues(3), ValuePrecision, RowValues(4), ValuePrecision, RowValues(5), ValuePrecision, CurrentHeType, "", 0)
                         Case Else
-                            AutoReportModule.AppendValues(_shapeRowLabel, 0, RowValues(1), Alignment, RowValues(2), Alignment, RowValues(3), Alignment, RowValues(4), Alignment, RowValues(5), Alignment, CurrentHeType, "", 0)
+                            AutoReportModule.AppendValues(_shapeRowLabel, 0, RowValues(1), ValuePrecision, RowValues(2), ValuePrecision, RowValues(3), ValuePrecision, RowValues(4), ValuePrecision, RowValues(5), ValuePrecision, CurrentHeType, "", 0)
                     End Select
                 End If
 
                 'Scale --------------------------------------------------------
                 RowValues = New Object() {Nothing, .wPP.Scale.Value, .wMLE.Scale.Value, .wMLE.Scale.SE, .wMLE.Scale.Lower, .wMLE.Scale.Upper}
                 If Dataset.Rank8 < 1 Then
-                    AutoReportModule.AppendValues(_scaleRowLabel, 0, RowValues(1), Alignment, RowValues(2), Alignment, RowValues(3), Alignment, RowValues(4), Alignment, RowValues(5), Alignment, CurrentHeType, "", 0)
+                    AutoReportModule.AppendValues(_scaleRowLabel, 0, RowValues(1), ValuePrecision, RowValues(2), ValuePrecision, RowValues(3), ValuePrecision, RowValues(4), ValuePrecision, RowValues(5), ValuePrecision, CurrentHeType, "", 0)
                 Else
                     Select Case Dataset.FirstRow
                         Case 1, 2
-                            AutoReportModule.AppendValues(_scaleRowLabel, 0, RowValues(1), Alignment, RowValues(2), Alignment, RowValues(3), Alignment, RowValues(4), Alignment, RowValues(5), Alignment, CurrentHeType, "", 0)
+                            AutoReportModule.AppendValues(_scaleRowLabel, 0, RowValues(1), ValuePrecision, RowValues(2), ValuePrecision, RowValues(3), ValuePrecision, RowValues(4), ValuePrecision, RowValues(5), ValuePrecision, CurrentHeType, "", 0)
                         Case Else
-                            AutoReportModule.AppendValues(_scaleRowLabel, 0, RowValues(1), Alignment, RowValues(2), Alignment, RowValues(3), Alignment, RowValues(4), Alignment, RowValues(5), Alignment, CurrentHeType, "", 0)
+                            AutoReportModule.AppendValues(_scaleRowLabel, 0, RowValues(1), ValuePrecision, RowValues(2), ValuePrecision, RowValues(3), ValuePrecision, RowValues(4), ValuePrecision, RowValues(5), ValuePrecision, CurrentHeType, "", 0)
                     End Select
                 End If
 
@@ -61,28 +61,28 @@ Namespace Reporting
                 RowValues = New Object() {Nothing, .wPP.Threshold.Value, .wMLE.Threshold.Value, Nothing, Nothing, Nothing}
                 ' Threshold carries no SE or limits, so slots 3 to 5 are Nothing and those columns
                 ' print empty.
-                AutoReportModule.AppendValues(StringTable.ReadString(1052872), 0, RowValues(1), Alignment, RowValues(2), Alignment, RowValues(3), Alignment, RowValues(4), Alignment, RowValues(5), Alignment, CurrentHeType, "", 0)
+                AutoReportModule.AppendValues(StringTable.ReadString(1052872), 0, RowValues(1), ValuePrecision, RowValues(2), ValuePrecision, RowValues(3), ValuePrecision, RowValues(4), ValuePrecision, RowValues(5), ValuePrecision, CurrentHeType, "", 0)
                 ' The blank first value puts the log-likelihood under the wMLE column.
-                AutoReportModule.AppendValues(StringTable.ReadString(938607), 0, "", 0, .LogLikelihood, Alignment, CurrentHeType, "", 0)
+                AutoReportModule.AppendValues(StringTable.ReadString(938607), 0, "", 0, .LogLikelihood, ValuePrecision, CurrentHeType, "", 0)
 
                 ' These calls run before the mean, median, mode and deviation rows below, so those
                 ' fields are read after being computed for this group's wPP and wMLE estimates.
                 WeibullCalculator.ComputeDistributionStats(Dataset.FirstRow, .wPP)
                 WeibullCalculator.ComputeDistributionStats(Dataset.FirstRow, .wMLE)
 
-                AutoReportModule.AppendValues(StringTable.ReadString(207229), 0, .wPP.Mean, Alignment, .wMLE.Mean, Alignment, CurrentHeType, "", 0)
-                AutoReportModule.AppendValues(StringTable.ReadString(11769), 0, .wPP.median, Alignment, .wMLE.median, Alignment, CurrentHeType, "", 0)
-                AutoReportModule.AppendValues(StringTable.ReadString(818384), 0, .wPP.Mode, Alignment, .wMLE.Mode, Alignment, CurrentHeType, "", 0)
+                AutoReportModule.AppendValues(StringTable.ReadString(207229), 0, .wPP.Mean, ValuePrecision, .wMLE.Mean, ValuePrecision, CurrentHeType, "", 0)
+                AutoReportModule.AppendValues(StringTable.ReadString(11769), 0, .wPP.median, ValuePrecision, .wMLE.median, ValuePrecision, CurrentHeType, "", 0)
+                AutoReportModule.AppendValues(StringTable.ReadString(818384), 0, .wPP.Mode, ValuePrecision, .wMLE.Mode, ValuePrecision, CurrentHeType, "", 0)
                 ' Abs keeps Sqrt from returning NaN when a variance comes out slightly negative
                 ' from rounding; a variance of 4 gives 2, and -1E-12 gives 1E-6 instead of NaN.
-                AutoReportModule.AppendValues(StringTable.ReadString(868656), 0, Sqrt(Abs(.wPP.Variance)), Alignment, Sqrt(Abs(.wMLE.Variance)), Alignment, CurrentHeType, "", 0)
+                AutoReportModule.AppendValues(StringTable.ReadString(868656), 0, Sqrt(Abs(.wPP.Variance)), ValuePrecision, Sqrt(Abs(.wMLE.Variance)), ValuePrecision, CurrentHeType, "", 0)
 
                 AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(1052899), 0, CurrentHeType, 0)
                 AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(295317), 0, CurrentHeType, 0)
                 ' These iteration counts describe only the wMLE fit.
-                AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(1052948), 0, .wMLE.DeIters, Alignment, CurrentHeType, 0)
-                AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(1053015), 0, .wMLE.NwRestarts, Alignment, CurrentHeType, 0)
-                AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(1053060), 0, .wMLE.NwIters, Alignment, CurrentHeType, 0)
+                AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(1052948), 0, .wMLE.DeIters, ValuePrecision, CurrentHeType, 0)
+                AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(1053015), 0, .wMLE.NwRestarts, ValuePrecision, CurrentHeType, 0)
+                AutoReportModule.AddBottomInfo1Parts(StringTable.ReadString(1053060), 0, .wMLE.NwIters, ValuePrecision, CurrentHeType, 0)
             End With
             ' This note reflects the significance level and sidedness behind the confidence
             ' limits.
@@ -114,7 +114,7 @@ Namespace Reporting
             End Select
 
             ' The footer joins the standard-error and bias-adjustment texts chosen above.
-            AutoReportModule.AddFooterText(StringTable.ReadString(1053338) & DeltaStr & StringTable.ReadString(1053478) & BiasStr & StringTable.ReadString(201514), Alignment, CurrentHeType, 0)
+            AutoReportModule.AddFooterText(StringTable.ReadString(1053338) & DeltaStr & StringTable.ReadString(1053478) & BiasStr & StringTable.ReadString(201514), ValuePrecision, CurrentHeType, 0)
 
             ' Layout is applied last so it covers every row and note appended above.
             AutoReportModule.ApplyKeepTogetherLayout(CurrentHeType, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1, 0.25, 0.5, 1, 0.5, 0.5, 0.5, 0.5, 0.25, 0.25, 0.25, 0.5, 0.5)

@@ -57,7 +57,7 @@ Namespace Reporting
                             RowValues(4) = SurvivalGrid(Dataset.ColumnCount, ItemCount, 2)
                         End If
                         RowValues(5) = ListSamples.FormatNumberValue(SurvivalGrid(Dataset.ColumnCount, ItemCount, 4), Dataset.Footnote)
-                        Call AutoReportModule.AppendValues(RowValues(1), 0, RowValues(2), Alignment, RowValues(3), Alignment, RowValues(4), Alignment, RowValues(5), Alignment, CurrentHeType, "", 0)
+                        Call AutoReportModule.AppendValues(RowValues(1), 0, RowValues(2), ValuePrecision, RowValues(3), ValuePrecision, RowValues(4), ValuePrecision, RowValues(5), ValuePrecision, CurrentHeType, "", 0)
                     Next
                 Else
                     Call AutoReportModule.AppendRow(CurrentHeType)
@@ -81,30 +81,30 @@ Namespace Reporting
                 ' The denominator is the sum of all four counts and includes this positive count,
                 ' so it cannot be zero here. For example, 6 failed of 20 gives 30 percent.
                 If .SumFailCensorCount > 0 Then
-                    Call AutoReportModule.AppendValues(Labels(9), 0, .NumFailCensorRows, 0, .SumFailCensorCount, Alignment, ListSamples.FormatNumberValue(100 * .SumFailCensorCount / (.SumLeftCensorCount + .SumIntCensorCount + .SumRightCensorCount + .SumFailCensorCount), ValueFormat2) & StringTable.ReadString(29421), Alignment, .TMinFCensor, Alignment, .TMaxFCensor, Alignment, CurrentHeType, "", 0)
+                    Call AutoReportModule.AppendValues(Labels(9), 0, .NumFailCensorRows, 0, .SumFailCensorCount, ValuePrecision, ListSamples.FormatNumberValue(100 * .SumFailCensorCount / (.SumLeftCensorCount + .SumIntCensorCount + .SumRightCensorCount + .SumFailCensorCount), ValueFormat2) & StringTable.ReadString(29421), ValuePrecision, .TMinFCensor, ValuePrecision, .TMaxFCensor, ValuePrecision, CurrentHeType, "", 0)
                 Else
                     ' When the count is zero, only the label, row count and count are written,
                     ' with no percent or time range.
-                    Call AutoReportModule.AppendValues(Labels(9), 0, .NumFailCensorRows, 0, .SumFailCensorCount, Alignment, CurrentHeType, "", 0)
+                    Call AutoReportModule.AppendValues(Labels(9), 0, .NumFailCensorRows, 0, .SumFailCensorCount, ValuePrecision, CurrentHeType, "", 0)
                 End If
                 If .SumRightCensorCount > 0 Then
-                    Call AutoReportModule.AppendValues(Labels(17), 0, .NumRightCensorRows, Alignment, .SumRightCensorCount, Alignment, ListSamples.FormatNumberValue(100 * .SumRightCensorCount / (.SumLeftCensorCount + .SumIntCensorCount + .SumRightCensorCount + .SumFailCensorCount), ValueFormat2) & StringTable.ReadString(29421), Alignment, .TMinRCensor, Alignment, .TMaxRCensor, Alignment, CurrentHeType, "", 0)
+                    Call AutoReportModule.AppendValues(Labels(17), 0, .NumRightCensorRows, ValuePrecision, .SumRightCensorCount, ValuePrecision, ListSamples.FormatNumberValue(100 * .SumRightCensorCount / (.SumLeftCensorCount + .SumIntCensorCount + .SumRightCensorCount + .SumFailCensorCount), ValueFormat2) & StringTable.ReadString(29421), ValuePrecision, .TMinRCensor, ValuePrecision, .TMaxRCensor, ValuePrecision, CurrentHeType, "", 0)
                 Else
-                    Call AutoReportModule.AppendValues(Labels(17), 0, .NumRightCensorRows, Alignment, .SumRightCensorCount, Alignment, CurrentHeType, "", 0)
+                    Call AutoReportModule.AppendValues(Labels(17), 0, .NumRightCensorRows, ValuePrecision, .SumRightCensorCount, ValuePrecision, CurrentHeType, "", 0)
                 End If
                 If .SumLeftCensorCount > 0 Then
-                    Call AutoReportModule.AppendValues(Labels(18), 0, .NumLeftCensorRows, Alignment, .SumLeftCensorCount, Alignment, ListSamples.FormatNumberValue(100 * .SumLeftCensorCount / (.SumLeftCensorCount + .SumIntCensorCount + .SumRightCensorCount + .SumFailCensorCount), ValueFormat2) & StringTable.ReadString(29421), Alignment, .TMinLCensor, Alignment, .TMaxLCensor, Alignment, CurrentHeType, "", 0)
+                    Call AutoReportModule.AppendValues(Labels(18), 0, .NumLeftCensorRows, ValuePrecision, .SumLeftCensorCount, ValuePrecision, ListSamples.FormatNumberValue(100 * .SumLeftCensorCount / (.SumLeftCensorCount + .SumIntCensorCount + .SumRightCensorCount + .SumFailCensorCount), ValueFormat2) & StringTable.ReadString(29421), ValuePrecision, .TMinLCensor, ValuePrecision, .TMaxLCensor, ValuePrecision, CurrentHeType, "", 0)
                 Else
-                    Call AutoReportModule.AppendValues(Labels(18), 0, .NumLeftCensorRows, Alignment, .SumLeftCensorCount, Alignment, CurrentHeType, "", 0)
+                    Call AutoReportModule.AppendValues(Labels(18), 0, .NumLeftCensorRows, ValuePrecision, .SumLeftCensorCount, ValuePrecision, CurrentHeType, "", 0)
                 End If
                 If .SumIntCensorCount > 0 Then
-                    Call AutoReportModule.AppendValues(Labels(19), 0, .NumIntCensorRows, Alignment, .SumIntCensorCount, Alignment, ListSamples.FormatNumberValue(100 * .SumIntCensorCount / (.SumLeftCensorCount + .SumIntCensorCount + .SumRightCensorCount + .SumFailCensorCount), ValueFormat2) & StringTable.ReadString(29421), Alignment, .TMinICensor, Alignment, .TMaxICensor, Alignment, CurrentHeType, "", 0)
+                    Call AutoReportModule.AppendValues(Labels(19), 0, .NumIntCensorRows, ValuePrecision, .SumIntCensorCount, ValuePrecision, ListSamples.FormatNumberValue(100 * .SumIntCensorCount / (.SumLeftCensorCount + .SumIntCensorCount + .SumRightCensorCount + .SumFailCensorCount), ValueFormat2) & StringTable.ReadString(29421), ValuePrecision, .TMinICensor, ValuePrecision, .TMaxICensor, ValuePrecision, CurrentHeType, "", 0)
                 Else
-                    Call AutoReportModule.AppendValues(Labels(19), 0, .NumIntCensorRows, Alignment, .SumIntCensorCount, Alignment, CurrentHeType, "", 0)
+                    Call AutoReportModule.AppendValues(Labels(19), 0, .NumIntCensorRows, ValuePrecision, .SumIntCensorCount, ValuePrecision, CurrentHeType, "", 0)
                 End If
                 ' The total row states 100 percent directly instead of dividing, so it is written
                 ' even when all four counts are zero.
-                Call AutoReportModule.AppendValues(Labels(11), 0, .NumFailCensorRows + .NumRightCensorRows + .NumLeftCensorRows + .NumIntCensorRows, 0, .SumLeftCensorCount + .SumIntCensorCount + .SumRightCensorCount + .SumFailCensorCount, Alignment, ListSamples.FormatNumberValue(100, ValueFormat2) & StringTable.ReadString(29421), Alignment, .TMin, Alignment, .TMax, Alignment, CurrentHeType, "", 0)
+                Call AutoReportModule.AppendValues(Labels(11), 0, .NumFailCensorRows + .NumRightCensorRows + .NumLeftCensorRows + .NumIntCensorRows, 0, .SumLeftCensorCount + .SumIntCensorCount + .SumRightCensorCount + .SumFailCensorCount, ValuePrecision, ListSamples.FormatNumberValue(100, ValueFormat2) & StringTable.ReadString(29421), ValuePrecision, .TMin, ValuePrecision, .TMax, ValuePrecision, CurrentHeType, "", 0)
             End With
             Call AutoReportModule.ApplyKeepTogetherLayout(CurrentHeType, MatrixPrintHelpers.Defaults.Left, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
         End Sub

@@ -193,9 +193,9 @@ Namespace Reporting
             _showBounds = CInt(PanelObjects(9).V(0))
             ShowDetails = CInt(PanelObjects(225).V(0))
             _fillStyle = CInt(PanelObjects(34).V(0))
-            _sectionCount = CInt(PanelObjects(66).V(0))
-            _minSections = CInt(PanelObjects(68).V(0))
-            _footerHeight = CInt(PanelObjects(59).V(0))
+            _showCensorSummary = CInt(PanelObjects(66).V(0))
+            _showMleNotes = CInt(PanelObjects(68).V(0))
+            _showWeibullReport = CInt(PanelObjects(59).V(0))
             ShowSurvival = CInt(PanelObjects(60).V(0))
             WriteEnabled = CInt(PanelObjects(61).V(0))
             _markerSize = CInt(PanelObjects(62).V(0))
@@ -208,8 +208,8 @@ Namespace Reporting
             End If
             _pageMarginLeft = CInt(PanelObjects(24).V(0))
             _sectionIndex = CInt(PanelObjects(25).V(0))
-            _lineStyle = CInt(PanelObjects(70).V(0))
-            _lineWidth = CInt(PanelObjects(21).V(0))
+            _showGroupScatterPlots = CInt(PanelObjects(70).V(0))
+            _showPooledSurvivalPlot = CInt(PanelObjects(21).V(0))
             _borderStyle = CInt(PanelObjects(64).V(0))
             _pageHeight = CInt(PanelObjects(65).V(0))
             _pageWidth = CInt(PanelObjects(172).V(0))
@@ -269,12 +269,12 @@ Namespace Reporting
             ' about 1.96.
             Dataset.ConfidenceLevel = DistributionFunctions.NormalQuantile(1.0 - Dataset.UpperBound / 2.0)
 
-            Alignment = CInt(PanelObjects(19).V(0))
+            ValuePrecision = CInt(PanelObjects(19).V(0))
             ' Panel value 1 maps to 0; every other value maps to 2.
-            If Alignment = 1 Then
-                Alignment = 0
+            If ValuePrecision = 1 Then
+                ValuePrecision = 0
             Else
-                Alignment = 2
+                ValuePrecision = 2
             End If
 
             ' Variables
@@ -294,8 +294,8 @@ Namespace Reporting
             ReDim SecondaryFactors(1)
             ProcDataHelpers.InitializeFactors(PanelObjects(4).V(0), 0, 0, MaxIndex, SecondaryFactors)
             ' If no grouping variable is selected, per-group plot choices are moved to their
-            ' pooled counterparts. _sectionIndex replaces _pageMarginLeft, and _lineWidth replaces
-            ' _lineStyle, so per-group scatter plots are not drawn.
+            ' pooled counterparts. _sectionIndex replaces _pageMarginLeft, and _showPooledSurvivalPlot replaces
+            ' _showGroupScatterPlots, so per-group scatter plots are not drawn.
             If MaxIndex > 0 Then
                 Dataset.ShowTable = Dataset.ShowTable + 1
                 ' The grouping variable is forced to TextOrNumeric so that both text and numeric
@@ -310,9 +310,9 @@ Namespace Reporting
                     _sectionIndex = 1
                     _pageMarginLeft = 0
                 End If
-                If _lineWidth = 1 Or _lineStyle = 1 Then
-                    _lineWidth = 1
-                    _lineStyle = 0
+                If _showPooledSurvivalPlot = 1 Or _showGroupScatterPlots = 1 Then
+                    _showPooledSurvivalPlot = 1
+                    _showGroupScatterPlots = 0
                 End If
                 Dataset.Order = 0
                 SeriesCount = 0
@@ -515,26 +515,26 @@ Namespace Reporting
                 ChartHelpers.PollForCancel()
                 GlobalSettings.CurrentSheetFormat.ActiveFlag = 0
                 StyleMapper.AppendLine(Panel.RichTextBox_Notes, Labels(33))
-                ' This is read again from the panel, so any change made to _sectionCount during
+                ' This is read again from the panel, so any change made to _showCensorSummary during
                 ' fitting does not affect which sections are written.
-                _sectionCount = CInt(PanelObjects(66).V(0))
+                _showCensorSummary = CInt(PanelObjects(66).V(0))
                 ChartHelpers.PollForCancel()
 
                 ' Report sections
                 For GroupIndex = 1 To Dataset.LastRow
                     Dataset.ColumnCount = GroupIndex
-                    If _sectionCount <> 0 Then
+                    If _showCensorSummary <> 0 Then
                         ' Sections are written per group in a fixed order: censor summary, Weibull
                         ' report, MLE notes, survival, bounds, details, the two parameter
                         ' variants, then the remaining two.
                         AutoReportModule.WriteSectionList(88, 88, _rulerIndex, _sectionLists)
                         WriteCensorSummary()
                     End If
-                    If _footerHeight <> 0 Then
+                    If _showWeibullReport <> 0 Then
                         AutoReportModule.WriteSectionList(2, 2, _rulerIndex, _sectionLists)
                         WriteWeibullReport()
                     End If
-                    If _minSections <> 0 Then
+                    If _showMleNotes <> 0 Then
                         AutoReportModule.WriteSectionList(83, 68, _rulerIndex, _sectionLists)
                         WriteMleNotes()
                     End If
@@ -585,13 +585,13 @@ Namespace Reporting
                         BuildLinePlots(KMPlotFileModule.PlotKind.YGridLines, RowOffset, _legendLabels)
                     End If
                 End If
-                If _lineStyle <> 0 Then
+                If _showGroupScatterPlots <> 0 Then
                     For GroupIndex = 1 To Dataset.LastRow
                         Dataset.ColumnCount = GroupIndex
                         RunScatterPlot(PageCount, _legendTitles)
                     Next
                 End If
-                If _lineWidth <> 0 Then
+                If _showPooledSurvivalPlot <> 0 Then
                     PlotSurvivalPooled(PageCount, _legendTitles)
                 End If
 
@@ -700,7 +700,7 @@ Namespace Reporting
                                 SurvivalGrid(GroupIndex, ItemCount, 1) = Dataset.Groups(GroupIndex).wMLE.Shape.Value
                                 SurvivalGrid(GroupIndex, ItemCount, 2) = Dataset.Groups(GroupIndex).wMLE.Scale.Value
                                 SurvivalGrid(GroupIndex, ItemCount, 4) = Dataset.Groups(GroupIndex).wMLE.Threshold.Value
-                                If _lineStyle <> 0 Then
+                                If _showGroupScatterPlots <> 0 Then
                                     ' In compare mode, one scatter plot is drawn per group and per
                                     ' enabled method.
                                     RunScatterPlot(PageCount, _legendTitles)
@@ -710,7 +710,7 @@ Namespace Reporting
                     End If
                 Next
 
-                If _lineWidth <> 0 Then
+                If _showPooledSurvivalPlot <> 0 Then
                     For GroupCount = 1 To ColumnsUsed
                         ItemCount = CInt(SpecialFunctions.ParseDouble(Mid(StringTable.ReadString(1050954), GroupCount, 1)))
                         If GroupSizes(ItemCount) <> 0 Then
@@ -722,11 +722,11 @@ Namespace Reporting
 
                 GlobalSettings.CurrentSheetFormat.ActiveFlag = 0
                 StyleMapper.AppendLine(Panel.RichTextBox_Notes, Labels(33))
-                _sectionCount = CInt(PanelObjects(66).V(0))
+                _showCensorSummary = CInt(PanelObjects(66).V(0))
                 ChartHelpers.PollForCancel()
                 For GroupIndex = 1 To Dataset.LastRow
                     Dataset.ColumnCount = GroupIndex
-                    If _sectionCount <> 0 Then
+                    If _showCensorSummary <> 0 Then
                         AutoReportModule.WriteSectionList(88, 88, _rulerIndex, _sectionLists)
                         WriteCensorSummary()
                     End If

@@ -77,7 +77,7 @@ Partial Friend NotInheritable Class WeibullReportWriter
                         End If
 
                         '  Print results line
-                        AutoReportModule.AppendValues(RowValues(1), Alignment, RowValues(2), Alignment, RowValues(3), Alignment, RowValues(4), Alignment, CurrentHeType, "", 0)
+                        AutoReportModule.AppendValues(RowValues(1), ValuePrecision, RowValues(2), ValuePrecision, RowValues(3), ValuePrecision, RowValues(4), ValuePrecision, CurrentHeType, "", 0)
                         HeaderRowCount = HeaderRowCount + 1
                     End If
                 End If

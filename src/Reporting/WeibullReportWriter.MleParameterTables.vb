@@ -27,10 +27,10 @@ Partial Friend NotInheritable Class WeibullReportWriter
             AutoReportModule.Invoke(StringTable.ReadString(822346), 0, _shapeRowLabel, 0, _scaleRowLabel, 0, CurrentHeType)
 
             ' Row for the shape estimate: its variance, then the shape–scale covariance.
-            AutoReportModule.AppendValues(StringTable.ReadString(530886) & _shapeRowLabel, 0, .wMLE.Vc1(1, 1), Alignment, .wMLE.Vc1(1, 2), Alignment, CurrentHeType, "", 0)
+            AutoReportModule.AppendValues(StringTable.ReadString(530886) & _shapeRowLabel, 0, .wMLE.Vc1(1, 1), ValuePrecision, .wMLE.Vc1(1, 2), ValuePrecision, CurrentHeType, "", 0)
             ' The covariance is read from Vc1(1, 2) again; a variance-covariance matrix is
             ' symmetric, so it equals the (2, 1) entry.
-            AutoReportModule.AppendValues(StringTable.ReadString(530886) & _scaleRowLabel, 0, .wMLE.Vc1(1, 2), Alignment, .wMLE.Vc1(2, 2), Alignment, CurrentHeType, "", 0)
+            AutoReportModule.AppendValues(StringTable.ReadString(530886) & _scaleRowLabel, 0, .wMLE.Vc1(1, 2), ValuePrecision, .wMLE.Vc1(2, 2), ValuePrecision, CurrentHeType, "", 0)
             ' Writes out all rows appended since the title, so it must come after the last
             ' AppendValues.
             AutoReportModule.ApplyKeepTogetherLayout(CurrentHeType, MatrixPrintHelpers.Defaults.Alternative, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)
@@ -207,7 +207,7 @@ Partial Friend NotInheritable Class WeibullReportWriter
                 'DATA General and Theoretical Columns
                 RowValues(1) = ListSamples.FormatNumberValue(Dataset.Estimates(PointIndex), Dataset.Footnote)
                 RowValues(2) = ListSamples.FormatNumberValue(Fraction, ValueFormat)
-                AutoReportModule.AppendValues(RowValues(1), Alignment, RowValues(2), Alignment, RowValues(3), Alignment, RowValues(4), Alignment, RowValues(5), Alignment, RowValues(6), Alignment, CurrentHeType, "", 0)
+                AutoReportModule.AppendValues(RowValues(1), ValuePrecision, RowValues(2), ValuePrecision, RowValues(3), ValuePrecision, RowValues(4), ValuePrecision, RowValues(5), ValuePrecision, RowValues(6), ValuePrecision, CurrentHeType, "", 0)
                 HeaderRowCount += 1
             Next
             AutoReportModule.ApplyKeepTogetherLayout(CurrentHeType, MatrixPrintHelpers.Defaults.Alternative, True, "", "", AutoReportModule.BlockKind.Default2, ZENDEZO.Enums._Precision.Double, 1.0F, 0.25F, 0.5F, 1, 0.5F, 0.5F, 0.5F, 0.5F, 0.25F, 0.25F, 0.25F, 0.5F, 0.5F)

@@ -164,7 +164,7 @@ Namespace Reporting
                         RowValues(3) = ListSamples.FormatNumberValue(Me.MidEstimate, Dataset.Footnote)
                         RowValues(4) = ListSamples.FormatNumberValue(Me.LowerBound, Dataset.Footnote)
                         RowValues(5) = ListSamples.FormatNumberValue(Me.UpperBound, Dataset.Footnote)
-                        Call AutoReportModule.AppendValues(RowValues(1), Me.Alignment, RowValues(2), Me.Alignment, RowValues(3), Me.Alignment, RowValues(4), Me.Alignment, RowValues(5), Me.Alignment, Me.CurrentHeType, "", 0)
+                        Call AutoReportModule.AppendValues(RowValues(1), Me.ValuePrecision, RowValues(2), Me.ValuePrecision, RowValues(3), Me.ValuePrecision, RowValues(4), Me.ValuePrecision, RowValues(5), Me.ValuePrecision, Me.CurrentHeType, "", 0)
                         Me.HeaderRowCount = Me.HeaderRowCount + 1
                     End If
                     If Me.ChartRequested > 0 Then

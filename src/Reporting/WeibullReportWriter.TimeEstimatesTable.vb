@@ -202,7 +202,7 @@ Partial Friend NotInheritable Class WeibullReportWriter
 
                     End If
 
-                    AutoReportModule.AppendValues(RowValues(1), Alignment, RowValues(2), Alignment, RowValues(3), Alignment, RowValues(4), Alignment, RowValues(5), Alignment, CurrentHeType, "", 0)
+                    AutoReportModule.AppendValues(RowValues(1), ValuePrecision, RowValues(2), ValuePrecision, RowValues(3), ValuePrecision, RowValues(4), ValuePrecision, RowValues(5), ValuePrecision, CurrentHeType, "", 0)
 
                     HeaderRowCount = HeaderRowCount + 1
 

@@ -29,7 +29,7 @@ Partial Friend NotInheritable Class WeibullReportWriter
     Dim TimeMax As Double
     Dim ItemCount As Integer
     Dim GroupCount As Integer
-    Dim Alignment As Integer
+    Dim ValuePrecision As Integer
     Dim GroupSizes() As Integer
     Dim LowerBounds() As Double
     Dim UpperBounds() As Double
@@ -156,20 +156,20 @@ Partial Friend NotInheritable Class WeibullReportWriter
     ''' </summary>
     Dim _sectionLists(1) As Reporting2.SectionListType
     Dim _sectionIndex As Integer
-    Dim _sectionCount As Integer
+    Dim _showCensorSummary As Integer
     Dim _maxSections As Integer
-    Dim _minSections As Integer
+    Dim _showMleNotes As Integer
     Dim _pageWidth As Integer
     Dim _pageHeight As Integer
     Dim _pageMarginLeft As Integer
     Dim ShowSurvival As Integer
     Dim _showBounds As Integer
-    Dim _footerHeight As Integer
+    Dim _showWeibullReport As Integer
     Dim WriteEnabled As Integer
     Dim ShowDetails As Integer
     Dim _colorIndex As Integer
-    Dim _lineStyle As Integer
-    Dim _lineWidth As Integer
+    Dim _showGroupScatterPlots As Integer
+    Dim _showPooledSurvivalPlot As Integer
     Dim _markerSize As Integer
     Dim _showParameters As Integer
     Dim _fillStyle As Integer
