@@ -277,15 +277,15 @@ L0:     ' get other plot parms
             If _tickCount >= 1 Then
                 _parms.NumVars = 1
                 _factorsA(1) = _factorsB(1)
-                _axisMode = _factorsA(1).Var.VarNo
-                _dataRowCount = ProcDataHelpers.FindLastFilledRow(_axisMode, _dataRowCount)
+                _sizeVar = _factorsA(1).Var.VarNo
+                _dataRowCount = ProcDataHelpers.FindLastFilledRow(_sizeVar, _dataRowCount)
 
                 ChartHelpers.PollForCancel()
             End If
 
-            ' _axisMode 0 means no X column was resolved, so the chart is abandoned with a
+            ' _sizeVar 0 means no X column was resolved, so the chart is abandoned with a
             ' message.
-            If _axisMode = 0 Then
+            If _sizeVar = 0 Then
                 _formError = StringTable.ReadString(949514)
                 GoTo L4
             End If
@@ -298,14 +298,14 @@ L0:     ' get other plot parms
             _parms.NumVars += 1
             _factorsA(_parms.NumVars) = _factorsB(1)
 
-            _runLength = _factorsA(_parms.NumVars).Var.VarNo
-            _dataRowCount = ProcDataHelpers.FindLastFilledRow(_runLength, _dataRowCount)
+            _countVar = _factorsA(_parms.NumVars).Var.VarNo
+            _dataRowCount = ProcDataHelpers.FindLastFilledRow(_countVar, _dataRowCount)
 
             ChartHelpers.PollForCancel()
 
         End If
 
-        If _runLength = 0 Then
+        If _countVar = 0 Then
             _formError = StringTable.ReadString(949593)
             GoTo L4
         End If

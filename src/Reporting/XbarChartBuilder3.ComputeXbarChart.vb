@@ -62,57 +62,57 @@ Namespace Reporting
             ReDim _points(_parms.Last)
             ReDim _labelNames(_parms.Last)
             ReDim _exportPaths(_parms.Last)
-            For _lastVisibleRow = _parms.First To _parms.Last
+            For _currentRow = _parms.First To _parms.Last
                 ' Cancellation is checked every 100 rows so that a long scan can be stopped
                 ' without paying for a check on each row.
-                If _lastVisibleRow Mod 100 = 0 Then ChartHelpers.PollForCancel()
-                If FilterEvaluator.CanShowRow(_lastVisibleRow, True) Then
-                    _showGrid = IsRowIncluded(_lastVisibleRow)
-                    If _showGrid Then
-                        Call ProcDataHelpers.LoadRowValuesOrBlank(_lastVisibleRow, _hatchStyle, _valueItems, _tagItems, _firstVisibleRow)
+                If _currentRow Mod 100 = 0 Then ChartHelpers.PollForCancel()
+                If FilterEvaluator.CanShowRow(_currentRow, True) Then
+                    _includeRow = IsRowIncluded(_currentRow)
+                    If _includeRow Then
+                        Call ProcDataHelpers.LoadRowValuesOrBlank(_currentRow, _hatchStyle, _valueItems, _tagItems, _missingCount)
                         ' A blank row label or point label should not drop the row, so those
                         ' misses are taken back off the count. After this, zero means the row is
                         ' usable.
-                        If _firstVisibleRow <> 0 Then
+                        If _missingCount <> 0 Then
                             If _parms.LabelVar > 0 Then
-                                If _valueItems(_zoomLevel).IsMissing Then _firstVisibleRow = _firstVisibleRow - 1
+                                If _valueItems(_zoomLevel).IsMissing Then _missingCount = _missingCount - 1
                             End If
                             If _parms.PointLabelVar > 0 Then
-                                If _valueItems(_viewportX).IsMissing Then _firstVisibleRow = _firstVisibleRow - 1
+                                If _valueItems(_viewportX).IsMissing Then _missingCount = _missingCount - 1
                             End If
                         End If
 
-                        If _firstVisibleRow = 0 Then
-                            _pointSpacing = 0.0R
-                            _pointRadius = 0.0R
-                            If _runLength > 0 Then _pointSpacing = CDbl(_tagItems(_runLength))
-                            If _axisMode > 0 Then _pointRadius = CDbl(_tagItems(_axisMode))
+                        If _missingCount = 0 Then
+                            _countValue = 0.0R
+                            _sizeValue = 0.0R
+                            If _countVar > 0 Then _countValue = CDbl(_tagItems(_countVar))
+                            If _sizeVar > 0 Then _sizeValue = CDbl(_tagItems(_sizeVar))
                             ' A negative count or size excludes the row from the chart.
-                            If _pointSpacing < 0.0R Then _firstVisibleRow = 1
-                            If _pointRadius < 0.0R Then _firstVisibleRow = 1
+                            If _countValue < 0.0R Then _missingCount = 1
+                            If _sizeValue < 0.0R Then _missingCount = 1
                             If _parms.ChartType = 2 Then
-                                _pointRadius = _pointSpacing
-                                If _pointRadius = 0.0R Then _pointRadius = 1.0R
+                                _sizeValue = _countValue
+                                If _sizeValue = 0.0R Then _sizeValue = 1.0R
                             End If
-                            If _pointRadius = 0.0R Then _firstVisibleRow = 1
+                            If _sizeValue = 0.0R Then _missingCount = 1
                             ' For every type except 3, the count may not exceed its size, so the
                             ' ratio stays at or below 1.
                             If _parms.ChartType <> 3 Then
-                                If _pointRadius < _pointSpacing Then _firstVisibleRow = 1
+                                If _sizeValue < _countValue Then _missingCount = 1
                             End If
                         End If
 
-                        If _firstVisibleRow = 0 Then
+                        If _missingCount = 0 Then
                             _parms.obscount = _parms.obscount + 1
-                            _points(_parms.obscount).Row = _lastVisibleRow
+                            _points(_parms.obscount).Row = _currentRow
                             _points(_parms.obscount).Segment = -1
                             ' The last segment whose first row is at or before this row decides.
                             ' The number is positive when the row lies inside that segment's
                             ' calculation range and negative when the row comes after its end.
                             ' Rows before every segment keep -1.
                             For _tickCount = 1 To _parms.CalcRows.NumSegments
-                                If _parms.CalcRows.rFirst(_tickCount) <= _lastVisibleRow Then
-                                    If _lastVisibleRow <= _parms.CalcRows.RLast(_tickCount) Then
+                                If _parms.CalcRows.rFirst(_tickCount) <= _currentRow Then
+                                    If _currentRow <= _parms.CalcRows.RLast(_tickCount) Then
                                         _points(_parms.obscount).Segment = _tickCount
                                     Else
                                         _points(_parms.obscount).Segment = -_tickCount
@@ -120,29 +120,29 @@ Namespace Reporting
                                 End If
                             Next _tickCount
                             _reportPage = _points(_parms.obscount).Segment
-                            _points(_parms.obscount).xbar = _pointSpacing / _pointRadius
-                            _points(_parms.obscount).Range = _pointRadius
-                            _points(_parms.obscount).Ewmaxbar = _pointSpacing
+                            _points(_parms.obscount).xbar = _countValue / _sizeValue
+                            _points(_parms.obscount).Range = _sizeValue
+                            _points(_parms.obscount).Ewmaxbar = _countValue
                             ' Only rows inside a calculation range feed the center-line sums.
                             ' Negative-segment rows are still plotted against their segment's
                             ' limits.
                             If _reportPage > 0 Then
-                                _parms.dsum(_reportPage) = _parms.dsum(_reportPage) + _pointSpacing
-                                _parms.nSum(_reportPage) = _parms.nSum(_reportPage) + _pointRadius
+                                _parms.dsum(_reportPage) = _parms.dsum(_reportPage) + _countValue
+                                _parms.nSum(_reportPage) = _parms.nSum(_reportPage) + _sizeValue
                                 _parms.Count(_reportPage) = _parms.Count(_reportPage) + 1
                             End If
-                            Call SpecialFunctions.AdjustLimit(_pointRadius, _labelOffset, _labelAngle)
+                            Call SpecialFunctions.AdjustLimit(_sizeValue, _labelOffset, _labelAngle)
                             Call SpecialFunctions.AdjustLimit(_points(_parms.obscount).xbar, _bottomPadding, _topPadding)
-                            Call SpecialFunctions.AdjustLimit(_pointSpacing, _rightPadding, _leftPadding)
+                            Call SpecialFunctions.AdjustLimit(_countValue, _rightPadding, _leftPadding)
                             If _parms.LabelVar > 0 Then
                                 _footerText = CStr(_tagItems(_parms.LabelVar))
                                 If _footerText > "" Then
                                     _labelNames(_parms.obscount) = ProcDataHelpers.FormatValue(_footerText, _factorsB(1))
                                 Else
-                                    _labelNames(_parms.obscount) = Format(_lastVisibleRow, "")
+                                    _labelNames(_parms.obscount) = Format(_currentRow, "")
                                 End If
                             Else
-                                _labelNames(_parms.obscount) = Format(_lastVisibleRow, "")
+                                _labelNames(_parms.obscount) = Format(_currentRow, "")
                             End If
                             If _parms.PointLabelVar > 0 Then
                                 _footerText = CStr(_tagItems(_parms.PointLabelVar))
@@ -157,7 +157,7 @@ Namespace Reporting
                         End If
                     End If
                 End If
-            Next _lastVisibleRow
+            Next _currentRow
 
             Call ChartHelpers.PollForCancel()
             ' The array is trimmed to the rows actually kept, so later loops can run to obscount.
@@ -230,26 +230,26 @@ Namespace Reporting
                     If _lineStyle Mod 100 = 0 Then ChartHelpers.PollForCancel()
                     ' Abs lets rows past a segment's calculation range get that segment's limits.
                     If Math.Abs(_points(_lineStyle).Segment) <> _reportPage Then Continue For
-                    _pointRadius = _points(_lineStyle).Range
+                    _sizeValue = _points(_lineStyle).Range
                     _tickOffset = _gridValues(_reportPage, _limitColumn)
                     Select Case _parms.ChartType
                         Case 0
                             _points(_lineStyle).SSTotal = _points(_lineStyle).xbar
                             ' The spread shrinks with sample size. For example, 0.196 / Sqrt(100)
                             ' = 0.0196.
-                            _tickSpacing = _scaleMin / Sqrt(_pointRadius)
+                            _tickSpacing = _scaleMin / Sqrt(_sizeValue)
                             Call LimitCalculator.UpdateChartLimits(_tickOffset, _tickSpacing, _lineStyle, _reportPage, _parms, _points, _barSpacing, _barWidth)
                             _points(_lineStyle).Rprilimits.Upper = _parms.UpperSpec
                             _points(_lineStyle).Rprilimits.Lower = _parms.LowerSpec
                         Case 1
                             ' Type 1 plots the raw count, so the center, the spread and the spec
                             ' limits are all scaled up by the row's size.
-                            _tickOffset = _tickOffset * _pointRadius
+                            _tickOffset = _tickOffset * _sizeValue
                             _points(_lineStyle).SSTotal = _points(_lineStyle).Ewmaxbar
-                            _tickSpacing = _scaleMin * Sqrt(_pointRadius)
+                            _tickSpacing = _scaleMin * Sqrt(_sizeValue)
                             Call LimitCalculator.UpdateChartLimits(_tickOffset, _tickSpacing, _lineStyle, _reportPage, _parms, _points, _barSpacing, _barWidth)
-                            _points(_lineStyle).Rprilimits.Upper = _parms.UpperSpec * _pointRadius
-                            _points(_lineStyle).Rprilimits.Lower = _parms.LowerSpec * _pointRadius
+                            _points(_lineStyle).Rprilimits.Upper = _parms.UpperSpec * _sizeValue
+                            _points(_lineStyle).Rprilimits.Lower = _parms.LowerSpec * _sizeValue
                         Case 2
                             _points(_lineStyle).SSTotal = _points(_lineStyle).Ewmaxbar
                             _tickSpacing = _scaleMin
@@ -258,7 +258,7 @@ Namespace Reporting
                             _points(_lineStyle).Rprilimits.Lower = _parms.LowerSpec
                         Case 3
                             _points(_lineStyle).SSTotal = _points(_lineStyle).Ewmaxbar / _points(_lineStyle).Range
-                            _tickSpacing = _scaleMin / Sqrt(_pointRadius)
+                            _tickSpacing = _scaleMin / Sqrt(_sizeValue)
                             Call LimitCalculator.UpdateChartLimits(_tickOffset, _tickSpacing, _lineStyle, _reportPage, _parms, _points, _barSpacing, _barWidth)
                             _points(_lineStyle).Rprilimits.Upper = _parms.UpperSpec
                             _points(_lineStyle).Rprilimits.Lower = _parms.LowerSpec
@@ -285,9 +285,9 @@ Namespace Reporting
                 For _lineStyle = 1 To _parms.obscount
                     _reportPage = Math.Abs(_points(_lineStyle).Segment)
                     If _reportPage <= 0 Then Continue For
-                    _lastVisibleRow = _points(_lineStyle).Row
-                    If _lastVisibleRow > _lengthIndices(_reportPage) Then _lengthIndices(_reportPage) = _lastVisibleRow
-                    If _lastVisibleRow < _offsetIndices(_reportPage) Then _offsetIndices(_reportPage) = _lastVisibleRow
+                    _currentRow = _points(_lineStyle).Row
+                    If _currentRow > _lengthIndices(_reportPage) Then _lengthIndices(_reportPage) = _currentRow
+                    If _currentRow < _offsetIndices(_reportPage) Then _offsetIndices(_reportPage) = _currentRow
                 Next
             End If
             If _sortKey = 1 Then

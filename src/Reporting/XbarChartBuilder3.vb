@@ -48,10 +48,10 @@ Partial Friend NotInheritable Class XbarChartBuilder3
 	Private _scaleMax As Double
 	Private _footerText As String
 	Private _reportPage As Integer
-	Private _pointRadius As Double
-	Private _pointSpacing As Double
-	Private _firstVisibleRow As Integer
-	Private _lastVisibleRow As Integer
+	Private _sizeValue As Double
+	Private _countValue As Double
+	Private _missingCount As Integer
+	Private _currentRow As Integer
 	Private _leftPadding As Double
 	Private _rightPadding As Double
 	Private _topPadding As Double
@@ -71,9 +71,9 @@ Partial Friend NotInheritable Class XbarChartBuilder3
 	Private _sortOrder As Integer
 	Private _filterMode As Integer
 	Private _labelVarCount As Integer
-	Private _runLength As Integer
+	Private _countVar As Integer
 	Private _formError As String
-	Private _axisMode As Integer
+	Private _sizeVar As Integer
 	Private _dataRowCount As Integer
 	Private _labelLastRow As Integer
 	Private _scaleMode As Integer
@@ -188,7 +188,7 @@ Partial Friend NotInheritable Class XbarChartBuilder3
 	Private _exportNames() As String
 	Private _exportPaths() As String
 	Private _sortKey As Integer
-	Private _showGrid As Boolean
+	Private _includeRow As Boolean
 	Private _coefficients() As Double
 	Private _savedStates() As Object
 	Private _zoomLevel As Integer
