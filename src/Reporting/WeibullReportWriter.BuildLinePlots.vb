@@ -16,14 +16,14 @@ Namespace Reporting
             ' export runs.
             Select Case kind
                 Case KMPlotFileModule.PlotKind.YTickMarks
-                    LineCount = 134
-                    Width = 135
+                    InputIndex = 134
+                    EditIndex = 135
                 Case KMPlotFileModule.PlotKind.XGridLines
-                    LineCount = 138
-                    Width = 139
+                    InputIndex = 138
+                    EditIndex = 139
                 Case KMPlotFileModule.PlotKind.YGridLines
-                    LineCount = 74
-                    Width = 75
+                    InputIndex = 74
+                    EditIndex = 75
             End Select
 
             ' Only slots 1 and 2 are used: 1 holds the fitted curve, 2 the curve read from a
@@ -79,10 +79,10 @@ Namespace Reporting
             ' The two export flags are checked independently, so a call can produce both layouts,
             ' or neither if both flags are zero.
             If _pageMarginLeft <> 0 Then
-                KMPlotFileModule.ExportTransposedPlots(kind, Dataset.RowCount, Dataset.LastRow, lines, labels, LineCount, Width, pageCount, pageNames, PanelObjects, Panel, "")
+                KMPlotFileModule.ExportTransposedPlots(kind, Dataset.RowCount, Dataset.LastRow, lines, labels, InputIndex, EditIndex, pageCount, pageNames, PanelObjects, Panel, "")
             End If
             If _sectionIndex <> 0 Then
-                KMPlotFileModule.ExportSinglePlot(kind, Dataset.RowCount, lines, labels, LineCount, Width, pageCount, pageNames, PanelObjects, Panel, "")
+                KMPlotFileModule.ExportSinglePlot(kind, Dataset.RowCount, lines, labels, InputIndex, EditIndex, pageCount, pageNames, PanelObjects, Panel, "")
             End If
         End Sub
 

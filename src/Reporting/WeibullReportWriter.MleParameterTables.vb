@@ -185,12 +185,12 @@ Partial Friend NotInheritable Class WeibullReportWriter
 
                     'Display Column Headings
                     ReDim ProbValues(5)
-                    For FontSize = 1 To Dataset.NumPredictors
-                        If FontSize <= Dataset.NumPredictors Then
+                    For PredictorIndex = 1 To Dataset.NumPredictors
+                        If PredictorIndex <= Dataset.NumPredictors Then
                             ' Probabilities are shown as percentages, for example 0.1 as 10, with
                             ' the suffix string added after.
-                            ProbValues(FontSize) = ListSamples.FormatNumberValue(Dataset.ResidualValues(FontSize) * 100, StringTable.ReadString(1052703))
-                            ProbValues(FontSize) &= StringTable.ReadString(1052714)
+                            ProbValues(PredictorIndex) = ListSamples.FormatNumberValue(Dataset.ResidualValues(PredictorIndex) * 100, StringTable.ReadString(1052703))
+                            ProbValues(PredictorIndex) &= StringTable.ReadString(1052714)
                         End If
                     Next
                     ' Only four probability headings are written, matching the four result columns

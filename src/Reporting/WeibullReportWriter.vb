@@ -76,8 +76,8 @@ Partial Friend NotInheritable Class WeibullReportWriter
     Dim ColumnIndex As Integer
     Dim SortOrder() As Integer
     Dim Ranks() As Integer
-    Dim FontSize As Integer
-    Dim Width As Integer
+    Dim PredictorIndex As Integer
+    Dim EditIndex As Integer
     Dim LineIndex As Integer
     Dim SurvivorIndex As Integer
     Dim ColorIndex As Integer
@@ -94,7 +94,7 @@ Partial Friend NotInheritable Class WeibullReportWriter
     Dim LegendTitle As ChartParameterTypes.DistTitleType
     Dim HeaderRowCount As Integer
     Dim LineData() As LegendStructures.LinePlotLineDataType
-    Dim LineCount As Integer
+    Dim InputIndex As Integer
     Dim Parms As ChartParameterTypes.LinePlotParmsType
     Dim Subtitle As ChartParameterTypes.DistTitleType
     Dim SummaryTitle As ChartParameterTypes.DistTitleType
