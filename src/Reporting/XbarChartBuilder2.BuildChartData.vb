@@ -61,14 +61,14 @@ Namespace Reporting
                 If FilterEvaluator.CanShowRow(_currentRow, True) Then
                     _includeRow = IsRowIncluded(_currentRow)
                     If _includeRow Then
-                        ProcDataHelpers.LoadRowValuesOrBlank(_currentRow, _failCount, _primaryValues, _breakValues, _missingCount)
+                        ProcDataHelpers.LoadRowValuesOrBlank(_currentRow, _lastVarSlot, _primaryValues, _breakValues, _missingCount)
                         If _missingCount <> 0 Then
                             ' A missing label or point-label value should not reject the row, so
                             ' each one is taken back out of the missing count.
-                            If _chartParams.LabelVar > 0 AndAlso _primaryValues(_residualCount).IsMissing Then
+                            If _chartParams.LabelVar > 0 AndAlso _primaryValues(_labelVarSlot).IsMissing Then
                                 _missingCount = _missingCount - 1
                             End If
-                            If _chartParams.PointLabelVar > 0 AndAlso _primaryValues(_predictedCount).IsMissing Then
+                            If _chartParams.PointLabelVar > 0 AndAlso _primaryValues(_pointLabelVarSlot).IsMissing Then
                                 _missingCount = _missingCount - 1
                             End If
                         End If

@@ -300,37 +300,37 @@ Partial Friend NotInheritable Class XbarChartBuilder2
       _trendDirection = SpecParser.ParseSingleIndex(0, _panelObjects(72).V(0))
       _labelCount = 0
       ' The label variable always goes directly after the data variables, at slot NumVars + 1;
-      ' with two data variables it sits at index 3. _residualCount keeps that slot for the
+      ' with two data variables it sits at index 3. _labelVarSlot keeps that slot for the
       ' text-type change below.
       If _chartParams.LabelVar > 0 Then
-         _failCount = _chartParams.NumVars + 1
-         _residualCount = _failCount
-         ReDim Preserve _primaryFactors(_failCount)
-         _primaryFactors(_failCount) = _secondaryFactors(1)
+         _lastVarSlot = _chartParams.NumVars + 1
+         _labelVarSlot = _lastVarSlot
+         ReDim Preserve _primaryFactors(_lastVarSlot)
+         _primaryFactors(_lastVarSlot) = _secondaryFactors(1)
       Else
-         _failCount = _chartParams.NumVars
+         _lastVarSlot = _chartParams.NumVars
       End If
 
       If _chartParams.PointLabelVar > 0 Then
          Call ProcDataHelpers.ReadVarInfoFromActiveSheet(AppEnums.SettingKey.Three, _chartParams.PointLabelVar, _varInfo)
 
          ' The point label variable always takes slot NumVars + 2, whether or not a label variable
-         ' is present; with two data variables it sits at index 4 and _failCount becomes 4.
-         _failCount = _chartParams.NumVars + 2
-         _predictedCount = _failCount
-         ReDim Preserve _primaryFactors(_failCount)
-         _primaryFactors(_failCount) = _pointLabelVarFactors(1)
+         ' is present; with two data variables it sits at index 4 and _lastVarSlot becomes 4.
+         _lastVarSlot = _chartParams.NumVars + 2
+         _pointLabelVarSlot = _lastVarSlot
+         ReDim Preserve _primaryFactors(_lastVarSlot)
+         _primaryFactors(_lastVarSlot) = _pointLabelVarFactors(1)
 
       End If
-      ' Index 0 of both arrays is a header entry; variables fill 1 to _failCount.
-      ReDim _labelValues(_failCount), _anovaRowNames(_failCount)
+      ' Index 0 of both arrays is a header entry; variables fill 1 to _lastVarSlot.
+      ReDim _labelValues(_lastVarSlot), _anovaRowNames(_lastVarSlot)
       _labelValues(0) = StringTable.ReadString(904914)
       _anovaRowNames(0) = ""
-      ReDim _primaryValues(_failCount)
+      ReDim _primaryValues(_lastVarSlot)
 
       _passCount = 0
       _outlierCount = 0
-      For _predictorIndex = 1 To _failCount
+      For _predictorIndex = 1 To _lastVarSlot
          _labelValues(_predictorIndex) = ProcDataHelpers.GetVarDisplayName(_primaryFactors(_predictorIndex), _levelCount, 0)
 
          _primaryValues(_predictorIndex) = _primaryFactors(_predictorIndex).Var
@@ -354,19 +354,19 @@ Partial Friend NotInheritable Class XbarChartBuilder2
       ' Change Type to text for the label variable
       If _chartParams.LabelVar > 0 Then
          Call ProcDataHelpers.ReadVarInfoFromActiveSheet(AppEnums.SettingKey.Three, _chartParams.LabelVar, _varInfo)
-         _primaryValues(_residualCount).InternalType = ZENDEZO.Enums._InternalType.Text
+         _primaryValues(_labelVarSlot).InternalType = ZENDEZO.Enums._InternalType.Text
          If Len(_varInfo.Format) > 0 Then
-            _primaryValues(_residualCount).Format = _varInfo.Format
-            _primaryValues(_residualCount).formatflag = 1
+            _primaryValues(_labelVarSlot).Format = _varInfo.Format
+            _primaryValues(_labelVarSlot).formatflag = 1
          End If
       End If
       ' Change Type to text for the PointLabel variable
       If _chartParams.PointLabelVar > 0 Then
          Call ProcDataHelpers.ReadVarInfoFromActiveSheet(AppEnums.SettingKey.Three, _chartParams.PointLabelVar, _varInfo)
-         _primaryValues(_predictedCount).InternalType = ZENDEZO.Enums._InternalType.Text
+         _primaryValues(_pointLabelVarSlot).InternalType = ZENDEZO.Enums._InternalType.Text
          If Len(_varInfo.Format) > 0 Then
-            _primaryValues(_predictedCount).Format = _varInfo.Format
-            _primaryValues(_predictedCount).formatflag = 1
+            _primaryValues(_pointLabelVarSlot).Format = _varInfo.Format
+            _primaryValues(_pointLabelVarSlot).formatflag = 1
          End If
       End If
 

@@ -190,9 +190,9 @@ Partial Friend NotInheritable Class XbarChartBuilder2
             End Select
             attr.LabelT = attr.LabelM & StringTable.ReadString(233900)
             If _chartParams.LabelVar > 0 Then
-                ' The axis label is taken from _labelValues at _failCount only when a label
+                ' The axis label is taken from _labelValues at _lastVarSlot only when a label
                 ' variable is set.
-                attr.LabelX = _labelValues(_failCount)
+                attr.LabelX = _labelValues(_lastVarSlot)
             Else
                 attr.LabelX = StringTable.ReadString(525881)
 

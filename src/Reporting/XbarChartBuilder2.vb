@@ -63,7 +63,7 @@ Partial Friend NotInheritable Class XbarChartBuilder2
     Dim ValuePrecision As Integer
     Dim _outlierCount As Integer
     Dim _passCount As Integer
-    Dim _failCount As Integer
+    Dim _lastVarSlot As Integer
     Dim _labelCount As Integer
     Dim _unstableCount As Integer
     Dim _shiftCount As Integer
@@ -191,8 +191,8 @@ Partial Friend NotInheritable Class XbarChartBuilder2
     Dim _includeRow As Boolean
     Dim _residualValues() As Double
     Dim _residualLabels() As Object
-    Dim _residualCount As Integer
-    Dim _predictedCount As Integer
+    Dim _labelVarSlot As Integer
+    Dim _pointLabelVarSlot As Integer
     Dim _firstRow As Integer
     Dim _iterationCount As Integer
 End Class

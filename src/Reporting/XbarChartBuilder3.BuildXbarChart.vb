@@ -349,41 +349,41 @@ L0:     ' get other plot parms
         ' ********************************************************* Set Up Points To Be Charted ****************************************************
         _seriesCount = 0
         ' _factorsB still holds the label variable parsed from panel object 3. It is appended at
-        ' NumVars + 1, and _zoomLevel remembers that slot. _hatchStyle always ends as the highest
+        ' NumVars + 1, and _labelVarSlot remembers that slot. _lastVarSlot always ends as the highest
         ' filled slot of _factorsA.
         If _parms.LabelVar > 0 Then
-            _hatchStyle = _parms.NumVars + 1
-            _zoomLevel = _hatchStyle
-            ReDim Preserve _factorsA(_hatchStyle)
-            _factorsA(_hatchStyle) = _factorsB(1)
+            _lastVarSlot = _parms.NumVars + 1
+            _labelVarSlot = _lastVarSlot
+            ReDim Preserve _factorsA(_lastVarSlot)
+            _factorsA(_lastVarSlot) = _factorsB(1)
         Else
-            _hatchStyle = _parms.NumVars
+            _lastVarSlot = _parms.NumVars
         End If
         '
         If _parms.PointLabelVar > 0 Then
             ProcDataHelpers.ReadVarInfoFromActiveSheet(AppEnums.SettingKey.Three, _parms.PointLabelVar, _varInfo)
 
-            ' The hover label goes at NumVars + 2, and _viewportX remembers that slot. For
+            ' The hover label goes at NumVars + 2, and _pointLabelVarSlot remembers that slot. For
             ' example, with X and Y this is slot 4.
-            _hatchStyle = _parms.NumVars + 2
-            _viewportX = _hatchStyle
-            ReDim Preserve _factorsA(_hatchStyle)
-            _factorsA(_hatchStyle) = _pointLabelVarFactors(1)
+            _lastVarSlot = _parms.NumVars + 2
+            _pointLabelVarSlot = _lastVarSlot
+            ReDim Preserve _factorsA(_lastVarSlot)
+            _factorsA(_lastVarSlot) = _pointLabelVarFactors(1)
         End If
 
         ' These arrays are sized to the highest slot. Index 0 is a heading entry (string 904914,
         ' empty export name), not a variable.
-        ReDim _labelTexts(_hatchStyle)
-        ReDim _exportNames(_hatchStyle)
+        ReDim _labelTexts(_lastVarSlot)
+        ReDim _exportNames(_lastVarSlot)
         _labelTexts(0) = StringTable.ReadString(904914)
         _exportNames(0) = ""
-        ReDim _valueItems(_hatchStyle)
+        ReDim _valueItems(_lastVarSlot)
         'note plotting relies on z var as well.
 
 
         _gridLines = 0
         _rulerCount = 0
-        For _tickCount = 1 To _hatchStyle
+        For _tickCount = 1 To _lastVarSlot
             _labelTexts(_tickCount) = ProcDataHelpers.GetVarDisplayName(_factorsA(_tickCount), _scaleMode, 0)
             _valueItems(_tickCount) = _factorsA(_tickCount).Var
             ' _gridLines ends as the largest column number in use. _rulerCount becomes 1 when two
@@ -404,18 +404,18 @@ L0:     ' get other plot parms
             ProcDataHelpers.ReadVarInfoFromActiveSheet(AppEnums.SettingKey.Three, _parms.LabelVar, _varInfo)
             ' Label and hover columns are forced to text, so values are shown as labels rather
             ' than plotted numbers.
-            _valueItems(_zoomLevel).InternalType = Enums._InternalType.Text
+            _valueItems(_labelVarSlot).InternalType = Enums._InternalType.Text
             If Len(_varInfo.Format) > 0 Then
-                _valueItems(_zoomLevel).Format = _varInfo.Format
-                _valueItems(_zoomLevel).formatflag = 1
+                _valueItems(_labelVarSlot).Format = _varInfo.Format
+                _valueItems(_labelVarSlot).formatflag = 1
             End If
         End If
         If _parms.PointLabelVar > 0 Then
             ProcDataHelpers.ReadVarInfoFromActiveSheet(AppEnums.SettingKey.Three, _parms.PointLabelVar, _varInfo)
-            _valueItems(_viewportX).InternalType = Enums._InternalType.Text ' add for hover
+            _valueItems(_pointLabelVarSlot).InternalType = Enums._InternalType.Text ' add for hover
             If Len(_varInfo.Format) > 0 Then
-                _valueItems(_viewportX).Format = _varInfo.Format
-                _valueItems(_viewportX).formatflag = 1
+                _valueItems(_pointLabelVarSlot).Format = _varInfo.Format
+                _valueItems(_pointLabelVarSlot).formatflag = 1
             End If
         End If
         '

@@ -69,16 +69,16 @@ Namespace Reporting
                 If FilterEvaluator.CanShowRow(_currentRow, True) Then
                     _includeRow = IsRowIncluded(_currentRow)
                     If _includeRow Then
-                        Call ProcDataHelpers.LoadRowValuesOrBlank(_currentRow, _hatchStyle, _valueItems, _tagItems, _missingCount)
+                        Call ProcDataHelpers.LoadRowValuesOrBlank(_currentRow, _lastVarSlot, _valueItems, _tagItems, _missingCount)
                         ' A blank row label or point label should not drop the row, so those
                         ' misses are taken back off the count. After this, zero means the row is
                         ' usable.
                         If _missingCount <> 0 Then
                             If _parms.LabelVar > 0 Then
-                                If _valueItems(_zoomLevel).IsMissing Then _missingCount = _missingCount - 1
+                                If _valueItems(_labelVarSlot).IsMissing Then _missingCount = _missingCount - 1
                             End If
                             If _parms.PointLabelVar > 0 Then
-                                If _valueItems(_viewportX).IsMissing Then _missingCount = _missingCount - 1
+                                If _valueItems(_pointLabelVarSlot).IsMissing Then _missingCount = _missingCount - 1
                             End If
                         End If
 

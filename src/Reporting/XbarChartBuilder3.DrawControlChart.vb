@@ -183,8 +183,8 @@ Partial Friend NotInheritable Class XbarChartBuilder3
             LabelSub.LabelT = LabelSub.LabelM & StringTable.ReadString(233900)
             If _parms.LabelVar > 0 Then
                 ' With a label variable, the x-axis label is the entry of _labelTexts at
-                ' _hatchStyle.
-                LabelSub.LabelX = _labelTexts(_hatchStyle)
+                ' _lastVarSlot.
+                LabelSub.LabelX = _labelTexts(_lastVarSlot)
             Else
                 LabelSub.LabelX = StringTable.ReadString(525881)
             End If

@@ -65,7 +65,7 @@ Partial Friend NotInheritable Class XbarChartBuilder3
 	Private _missingRowsSetting As Integer
 	Private _rulerCount As Integer
 	Private _gridLines As Integer
-	Private _hatchStyle As Integer
+	Private _lastVarSlot As Integer
 	Private _seriesCount As Integer
 	Private _outlierCount As Integer
 	Private _sortOrder As Integer
@@ -191,8 +191,8 @@ Partial Friend NotInheritable Class XbarChartBuilder3
 	Private _includeRow As Boolean
 	Private _coefficients() As Double
 	Private _savedStates() As Object
-	Private _zoomLevel As Integer
-	Private _viewportX As Integer
+	Private _labelVarSlot As Integer
+	Private _pointLabelVarSlot As Integer
 	Private _firstRow As Integer
 	Private _frameIndex As Integer
 End Class
