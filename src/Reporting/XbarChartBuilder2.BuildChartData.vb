@@ -289,7 +289,7 @@ Namespace Reporting
                 End If
             Next
 
-            If _factorIndex <> 0 Then
+            If _addPoints <> 0 Then
                 ' Per segment, this finds the lowest and highest row among its points. The lowest
                 ' starts at Last and the highest at 0, so that any row narrows them. Rows after a
                 ' segment, and rows before segment 1, are counted through Abs.

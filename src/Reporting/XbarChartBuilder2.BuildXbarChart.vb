@@ -188,7 +188,7 @@ Partial Friend NotInheritable Class XbarChartBuilder2
       End If
       ' Keeps the panel's fixed-mean setting, because the second pass overwrites FixedMeanInt with
       ' 1.
-      _errorTermCount = _chartParams.FixedMeanInt
+      _panelFixedMeanInt = _chartParams.FixedMeanInt
 
       ' This entry sets how many "0" characters close the label format; with 2 the format is nine
       ' "#" characters, the looked-up string and "00". Zero or less uses the other looked-up
@@ -207,7 +207,7 @@ Partial Friend NotInheritable Class XbarChartBuilder2
       _chartParams.showzones = 1
       _chartParams.UseRuns = 1
       _chartParams.Showruns = 1
-      _factorIndex = CInt(_panelObjects(61).V(0))
+      _addPoints = CInt(_panelObjects(61).V(0))
 
       _groupIndex = CInt(_panelObjects(40).V(0))
 
@@ -504,7 +504,7 @@ Partial Friend NotInheritable Class XbarChartBuilder2
       End If
 
       ' Forces the fixed-mean flag on for the second pass whatever the panel held; the panel's own
-      ' value was saved in _errorTermCount earlier.
+      ' value was saved in _panelFixedMeanInt earlier.
       _chartParams.FixedMeanInt = 1
       _anovaTableCount = 2
       Call BuildChartData()

@@ -78,7 +78,7 @@ Partial Friend NotInheritable Class XbarChartBuilder2
     Dim _lowerSpec As Double
     Dim _upperSpec As Double
     Dim _groupIndex As Integer
-    Dim _factorIndex As Integer
+    Dim _addPoints As Integer
     Dim _responseIndex As Integer
     Dim _predictorIndex As Integer
     Dim _varianceIndex As Integer
@@ -181,7 +181,7 @@ Partial Friend NotInheritable Class XbarChartBuilder2
     Dim _stageVarCount As Integer
     Dim _effectValues() As Double
     Dim _effectCount As Integer
-    Dim _errorTermCount As Integer
+    Dim _panelFixedMeanInt As Integer
     Dim _pointLabelVarFactors() As Factors.FactorType
     Dim _pointLabelVarCount As Integer
     Dim _pointLabelLastRow As Integer

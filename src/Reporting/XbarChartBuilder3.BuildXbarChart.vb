@@ -219,8 +219,8 @@ L0:     ' get other plot parms
             PanelValueReader.ReadPanelRange(1, 33, 34, 35, _parms.FixedMeanInt, _markerValues, _dataRowCount, _passCount, _panelObjects)
         End If
         ' The panel's fixed-mean setting is saved here because the second pass at 528 overwrites
-        ' FixedMeanInt with 1; read _failCount, not FixedMeanInt, for the user's original choice.
-        _failCount = _parms.FixedMeanInt
+        ' FixedMeanInt with 1; read _panelFixedMeanInt, not FixedMeanInt, for the user's original choice.
+        _panelFixedMeanInt = _parms.FixedMeanInt
         _tickCount = CInt(SpecialFunctions.ToDouble2(_panelObjects(46).V(0)))
         If _tickCount > 0 Then
             ' The label format is nine '#' characters, then string 260363, then one '0' per
@@ -238,7 +238,7 @@ L0:     ' get other plot parms
         _parms.UseRuns = 1
 
         _parms.Showruns = 1
-        _stepCount = CInt(_panelObjects(61).V(0)) ' add points flag
+        _addPoints = CInt(_panelObjects(61).V(0)) ' add points flag
         _lineCount = CInt(_panelObjects(40).V(0))
         _parms.ShowXBARplot = CInt(_panelObjects(62).V(0)) ' Added for version 112
 

@@ -273,7 +273,7 @@ Namespace Reporting
                     Call ControlChartRules.Advance(_reportPage, _parms.obscount, 99, _parms.RangeChart, _points, _parms.axbar(_reportPage), _parms.bxbar(_reportPage), _panel)
                 End If
             Next _reportPage
-            If _stepCount <> 0 Then
+            If _addPoints <> 0 Then
                 ReDim _offsetIndices(_colorIndex)
                 ' Each segment's first row starts at Last, the highest possible row, and its last
                 ' row starts at 0 from ReDim. The loop then narrows both to the rows actually

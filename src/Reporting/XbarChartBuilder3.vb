@@ -80,7 +80,7 @@ Partial Friend NotInheritable Class XbarChartBuilder3
 	Private _xMinimum As Double
 	Private _xMaximum As Double
 	Private _lineCount As Integer
-	Private _stepCount As Integer
+	Private _addPoints As Integer
 	Private _gapCount As Integer
 	Private _tickCount As Integer
 	Private _fieldCount As Integer
@@ -181,7 +181,7 @@ Partial Friend NotInheritable Class XbarChartBuilder3
 	Private _stageVarCount As Integer
 	Private _markerValues() As Double
 	Private _passCount As Integer
-	Private _failCount As Integer
+	Private _panelFixedMeanInt As Integer
 	Private _pointLabelVarFactors() As Factors.FactorType
 	Private _pointLabelVarCount As Integer
 	Private _pointLabelLastRow As Integer
