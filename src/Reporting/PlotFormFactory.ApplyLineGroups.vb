@@ -74,7 +74,7 @@ Partial Module PlotFormFactory
                     ' All fourteen form types above share the single default BoxPlotFrm. Applying
                     ' settings for any one of them replaces the settings left by the others.
                     Dim objFrm As ZENDEZO.BoxPlotFrm = My.Forms.BoxPlotFrm
-                    objFrm._plotCountE = 0
+                    objFrm._ghostLinePart = 0
                     objFrm._lineGroupSettings = lineGroups.Clone
                     objFrm.GhostReset()
                     objFrm = Nothing
@@ -86,7 +86,7 @@ Partial Module PlotFormFactory
                     objFrm = Nothing
                 Case ZENDEZO.Enums._FormType.DendroFrm
                     Dim objFrm As ZENDEZO.DendroFrm = My.Forms.DendroFrm
-                    objFrm.MinValue = 0
+                    objFrm._ghostLinePart = 0
                     objFrm.LineGroupSettings = lineGroups.Clone
                     objFrm.GhostReset()
                     objFrm = Nothing
@@ -115,7 +115,7 @@ Partial Module PlotFormFactory
                     objFrm = Nothing
                 Case ZENDEZO.Enums._FormType.ScatPlotErrorFrm
                     Dim objFrm As ZENDEZO.ScatterPlotErrorFrm = My.Forms.ScatterPlotErrorFrm
-                    objFrm._gridSize = 0
+                    objFrm._ghostLinePart = 0
                     objFrm._lineGroups = lineGroups.Clone
                     objFrm.GhostReset()
                     objFrm = Nothing

@@ -61,7 +61,7 @@ Partial Module PlotFormFactory
                     _FormType.ComboFrm1, _FormType.ComboFrm2
 
                 With BoxPlotFrm
-                    ._plotCountE = 0
+                    ._ghostLinePart = 0
                     ._tickmarkSettings = CType(tickmarks.Clone(), TickmarkStructure)
                     .GhostReset()
                 End With
@@ -76,7 +76,7 @@ Partial Module PlotFormFactory
 
             Case _FormType.DendroFrm
                 With DendroFrm
-                    .MinValue = 0
+                    ._ghostLinePart = 0
                     .TickmarkSettings = CType(tickmarks.Clone(), TickmarkStructure)
                     .GhostReset()
                 End With
@@ -104,7 +104,7 @@ Partial Module PlotFormFactory
 
             Case _FormType.ScatPlotErrorFrm
                 With ScatterPlotErrorFrm
-                    ._gridSize = 0
+                    ._ghostLinePart = 0
                     ._tickmarkSettings = CType(tickmarks.Clone(), TickmarkStructure)
                     .GhostReset()
                 End With

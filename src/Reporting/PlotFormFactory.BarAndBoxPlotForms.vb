@@ -43,7 +43,7 @@ Partial Module PlotFormFactory
                     frm.GhostReset()
                 Case ZENDEZO.Enums._FormType.BoxPlotFrm2, ZENDEZO.Enums._FormType.BoxPlotFrm1, ZENDEZO.Enums._FormType.DotPlotFrm1, ZENDEZO.Enums._FormType.DotPlotFrm2, ZENDEZO.Enums._FormType.PercentileFrm1, ZENDEZO.Enums._FormType.PercentileFrm2, ZENDEZO.Enums._FormType.DensityPlotFrm1, ZENDEZO.Enums._FormType.DensityPlotFrm2, ZENDEZO.Enums._FormType.ErrorBarFrm1, ZENDEZO.Enums._FormType.ErrorBarFrm2, ZENDEZO.Enums._FormType.HistogramFrm1, ZENDEZO.Enums._FormType.HistogramFrm2, ZENDEZO.Enums._FormType.ComboFrm1, ZENDEZO.Enums._FormType.ComboFrm2
                     Dim frm As ZENDEZO.BoxPlotFrm = AppHost.ActiveDataFactory.GetBoxPlotFrm()
-                    frm._plotCountE = 0
+                    frm._ghostLinePart = 0
                     frm.DefaultBarType = CType(settings.Clone, LegendStructures.BarType)
                     frm.GhostReset()
                 Case ZENDEZO.Enums._FormType.DblDendroFrm, ZENDEZO.Enums._FormType.ViolinPlotFrm2
@@ -55,7 +55,7 @@ Partial Module PlotFormFactory
                 ' branch above.
                 Case ZENDEZO.Enums._FormType.DendroFrm
                     Dim frm As ZENDEZO.DendroFrm = AppHost.ActiveDataFactory.GetDendroFrm()
-                    frm.MinValue = 0
+                    frm._ghostLinePart = 0
                     frm._barType = CType(settings.Clone, LegendStructures.BarType)
                     frm.GhostReset()
                 ' HistogramFrm has its own form. HistogramFrm1 and HistogramFrm2 fall under the
@@ -77,7 +77,7 @@ Partial Module PlotFormFactory
                     frm.GhostReset()
                 Case ZENDEZO.Enums._FormType.ScatPlotErrorFrm
                     Dim frm As ZENDEZO.ScatterPlotErrorFrm = AppHost.ActiveDataFactory.GetScatterPlotErrorFrm()
-                    frm._gridSize = 0
+                    frm._ghostLinePart = 0
                     frm._barSettings = CType(settings.Clone, LegendStructures.BarType)
                     frm.GhostReset()
                 Case ZENDEZO.Enums._FormType.BAPlotFrm
@@ -127,7 +127,7 @@ Partial Module PlotFormFactory
                 ' form returned by GetBoxPlotFrm.
                 Case ZENDEZO.Enums._FormType.BoxPlotFrm2, ZENDEZO.Enums._FormType.BoxPlotFrm1, ZENDEZO.Enums._FormType.DotPlotFrm1, ZENDEZO.Enums._FormType.DotPlotFrm2, ZENDEZO.Enums._FormType.PercentileFrm1, ZENDEZO.Enums._FormType.PercentileFrm2, ZENDEZO.Enums._FormType.DensityPlotFrm1, ZENDEZO.Enums._FormType.DensityPlotFrm2, ZENDEZO.Enums._FormType.ErrorBarFrm1, ZENDEZO.Enums._FormType.ErrorBarFrm2, ZENDEZO.Enums._FormType.HistogramFrm1, ZENDEZO.Enums._FormType.HistogramFrm2, ZENDEZO.Enums._FormType.ComboFrm1, ZENDEZO.Enums._FormType.ComboFrm2
                     Dim frm As ZENDEZO.BoxPlotFrm = AppHost.ActiveDataFactory.GetBoxPlotFrm()
-                    frm._plotCountE = 0
+                    frm._ghostLinePart = 0
                     ' CType throws InvalidCastException if Clone does not return a
                     ' BorderBoxPlotType.
                     frm._boxPlotBorder = CType(borderSettings.Clone, LegendStructures.BorderBoxPlotType)
@@ -154,7 +154,7 @@ Partial Module PlotFormFactory
                     frm.GhostReset()
                 Case ZENDEZO.Enums._FormType.ScatPlotErrorFrm
                     Dim frm As ZENDEZO.ScatterPlotErrorFrm = AppHost.ActiveDataFactory.GetScatterPlotErrorFrm()
-                    frm._gridSize = 0
+                    frm._ghostLinePart = 0
                     frm._boxPlotBorder = CType(borderSettings.Clone, LegendStructures.BorderBoxPlotType)
                     frm.GhostReset()
                 Case ZENDEZO.Enums._FormType.BAPlotFrm

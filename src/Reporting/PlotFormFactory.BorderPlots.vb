@@ -19,7 +19,7 @@ Partial Module PlotFormFactory
                     ' Each window has its own field that is zeroed before the new border is set.
                     ' The field name differs per window, so a new Case must zero that window's
                     ' matching field.
-                    ._plotCountE = 0
+                    ._ghostLinePart = 0
                     ' The window stores the result of Clone, not the caller's object. If
                     ' BorderDotPlot is Nothing while a Case matches, Clone throws after the field
                     ' above is already zeroed, leaving the old border in place and GhostReset
@@ -59,7 +59,7 @@ Partial Module PlotFormFactory
                 End With
             Case Enums._FormType.ScatPlotErrorFrm
                 With AppContext.FormFactory.ScatterPlotErrorFrm
-                    ._gridSize = 0
+                    ._ghostLinePart = 0
                     ._dotPlotBorder = CType(BorderDotPlot.Clone(), LegendStructures.BorderDotPlotType)
                     .GhostReset()
                 End With
@@ -92,7 +92,7 @@ Partial Module PlotFormFactory
         Select Case FormType
             Case Enums._FormType.BoxPlotFrm2, Enums._FormType.BoxPlotFrm1, Enums._FormType.DotPlotFrm1, Enums._FormType.DotPlotFrm2, Enums._FormType.PercentileFrm1, Enums._FormType.PercentileFrm2, Enums._FormType.DensityPlotFrm1, Enums._FormType.DensityPlotFrm2, Enums._FormType.ErrorBarFrm1, Enums._FormType.ErrorBarFrm2, Enums._FormType.HistogramFrm1, Enums._FormType.HistogramFrm2, Enums._FormType.ComboFrm1, Enums._FormType.ComboFrm2
                 With AppContext.FormFactory.BoxPlotFrm
-                    ._plotCountE = 0
+                    ._ghostLinePart = 0
                     ._dataTraceBorder = CType(BorderDTrace.Clone(), LegendStructures.BorderDTraceType)
                     .GhostReset()
                 End With
@@ -116,7 +116,7 @@ Partial Module PlotFormFactory
                 End With
             Case Enums._FormType.ScatPlotErrorFrm
                 With AppContext.FormFactory.ScatterPlotErrorFrm
-                    ._gridSize = 0
+                    ._ghostLinePart = 0
                     ._dTraceBorder = CType(BorderDTrace.Clone(), LegendStructures.BorderDTraceType)
                     .GhostReset()
                 End With
@@ -149,7 +149,7 @@ Partial Module PlotFormFactory
         Select Case FormType
             Case Enums._FormType.BoxPlotFrm2, Enums._FormType.BoxPlotFrm1, Enums._FormType.DotPlotFrm1, Enums._FormType.DotPlotFrm2, Enums._FormType.PercentileFrm1, Enums._FormType.PercentileFrm2, Enums._FormType.DensityPlotFrm1, Enums._FormType.DensityPlotFrm2, Enums._FormType.ErrorBarFrm1, Enums._FormType.ErrorBarFrm2, Enums._FormType.HistogramFrm1, Enums._FormType.HistogramFrm2, Enums._FormType.ComboFrm1, Enums._FormType.ComboFrm2
                 With AppContext.FormFactory.BoxPlotFrm
-                    ._plotCountE = 0
+                    ._ghostLinePart = 0
                     ._histogramBorder = CType(BorderHisto.Clone(), LegendStructures.BorderHistoType)
                     .GhostReset()
                 End With
@@ -173,7 +173,7 @@ Partial Module PlotFormFactory
                 End With
             Case Enums._FormType.ScatPlotErrorFrm
                 With AppContext.FormFactory.ScatterPlotErrorFrm
-                    ._gridSize = 0
+                    ._ghostLinePart = 0
                     ._histoBorder = CType(BorderHisto.Clone(), LegendStructures.BorderHistoType)
                     .GhostReset()
                 End With

@@ -31,7 +31,7 @@ Partial Module PlotFormFactory
 
                 Case ZENDEZO.Enums._FormType.ScatPlotErrorFrm
                     Dim scatterErrorForm As ZENDEZO.ScatterPlotErrorFrm = Global.AppContext.FormFactory.GetScatterPlotErrorFrm()
-                    scatterErrorForm._gridSize = 0
+                    scatterErrorForm._ghostLinePart = 0
                     scatterErrorForm._symbolGroups = CType(symbolGroups.Clone(), LegendStructures.SymbolGroupsStructure)
                     scatterErrorForm.GhostReset()
                     scatterErrorForm = Nothing
@@ -134,7 +134,7 @@ Partial Module PlotFormFactory
                     ZENDEZO.Enums._FormType.ComboFrm1,
                     ZENDEZO.Enums._FormType.ComboFrm2
                     Dim boxForm As ZENDEZO.BoxPlotFrm = Global.AppContext.FormFactory.GetBoxPlotFrm()
-                    boxForm._plotCountE = 0
+                    boxForm._ghostLinePart = 0
                     boxForm._symbolGroupSettings = CType(symbolGroups.Clone(), LegendStructures.SymbolGroupsStructure)
                     boxForm.GhostReset()
                     boxForm = Nothing
@@ -150,7 +150,7 @@ Partial Module PlotFormFactory
 
                 Case ZENDEZO.Enums._FormType.DendroFrm
                     Dim dendroForm As ZENDEZO.DendroFrm = Global.AppContext.FormFactory.GetDendroFrm()
-                    dendroForm.MinValue = 0
+                    dendroForm._ghostLinePart = 0
                     dendroForm.SymbolGroupSettings = CType(symbolGroups.Clone(), LegendStructures.SymbolGroupsStructure)
                     dendroForm.GhostReset()
                     dendroForm = Nothing

@@ -58,7 +58,7 @@ Namespace Reporting
                     ' BoxPlotFrm. Only plain HistogramFrm goes to HistogramFrm.
                     Case _FormType.BoxPlotFrm2, _FormType.BoxPlotFrm1, _FormType.DotPlotFrm1, _FormType.DotPlotFrm2, _FormType.PercentileFrm1, _FormType.PercentileFrm2, _FormType.DensityPlotFrm1, _FormType.DensityPlotFrm2, _FormType.ErrorBarFrm1, _FormType.ErrorBarFrm2, _FormType.HistogramFrm1, _FormType.HistogramFrm2, _FormType.ComboFrm1, _FormType.ComboFrm2
                         With AppHost.Forms.BoxPlotFrm
-                            ._plotCountE = 1
+                            ._ghostLinePart = 1
                             ._lineAddEnds = DirectCast(lineEnds.Clone, LegendStructures.LineAddEndsType)
                             .GhostReset()
                         End With
@@ -72,7 +72,7 @@ Namespace Reporting
                         End With
                     Case _FormType.DendroFrm
                         With AppHost.Forms.DendroFrm
-                            .MinValue = 1
+                            ._ghostLinePart = 1
                             .LineAddEnds = DirectCast(lineEnds.Clone, LegendStructures.LineAddEndsType)
                             .GhostReset()
                         End With
@@ -96,7 +96,7 @@ Namespace Reporting
                         End With
                     Case _FormType.ScatPlotErrorFrm
                         With AppHost.Forms.ScatterPlotErrorFrm
-                            ._gridSize = 1
+                            ._ghostLinePart = 1
                             ._lineAddEnds = DirectCast(lineEnds.Clone, LegendStructures.LineAddEndsType)
                             .GhostReset()
                         End With

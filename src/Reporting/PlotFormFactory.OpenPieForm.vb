@@ -44,7 +44,7 @@ Friend Module PlotFormFactory
                 ' same form. HistogramFrm alone gets its own window, further down.
                 Case Enums._FormType.BoxPlotFrm2, Enums._FormType.BoxPlotFrm1, Enums._FormType.DotPlotFrm1, Enums._FormType.DotPlotFrm2, Enums._FormType.PercentileFrm1, Enums._FormType.PercentileFrm2, Enums._FormType.DensityPlotFrm1, Enums._FormType.DensityPlotFrm2, Enums._FormType.ErrorBarFrm1, Enums._FormType.ErrorBarFrm2, Enums._FormType.HistogramFrm1, Enums._FormType.HistogramFrm2, Enums._FormType.ComboFrm1, Enums._FormType.ComboFrm2
                     With AppHost.ActiveDataFactory.GetBoxPlotFrm()
-                        ._plotCountE = 0
+                        ._ghostLinePart = 0
                         ._textLineSettings = textLine.Clone()
                         .GhostReset()
                     End With
@@ -58,7 +58,7 @@ Friend Module PlotFormFactory
                     End With
                 Case Enums._FormType.DendroFrm
                     With AppHost.ActiveDataFactory.GetDendroFrm()
-                        .MinValue = 0
+                        ._ghostLinePart = 0
                         .TextLineSettings = textLine.Clone()
                         .GhostReset()
                     End With
@@ -82,7 +82,7 @@ Friend Module PlotFormFactory
                     End With
                 Case Enums._FormType.ScatPlotErrorFrm
                     With AppHost.ActiveDataFactory.GetScatterPlotErrorFrm()
-                        ._gridSize = 0
+                        ._ghostLinePart = 0
                         ._textLineSettings = textLine.Clone()
                         .GhostReset()
                     End With

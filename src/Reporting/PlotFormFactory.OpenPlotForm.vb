@@ -38,7 +38,7 @@ Partial Module PlotFormFactory
             ' keeps its settings there.
             Case _FormType.BoxPlotFrm1, _FormType.BoxPlotFrm2, _FormType.DotPlotFrm1, _FormType.DotPlotFrm2, _FormType.PercentileFrm1, _FormType.PercentileFrm2, _FormType.DensityPlotFrm1, _FormType.DensityPlotFrm2, _FormType.ErrorBarFrm1, _FormType.ErrorBarFrm2, _FormType.HistogramFrm1, _FormType.HistogramFrm2, _FormType.ComboFrm1, _FormType.ComboFrm2
                 With AppHost.Forms.BoxPlotFrm
-                    ._plotCountE = 0
+                    ._ghostLinePart = 0
                     ._metaSettings = CType(g.Clone(), LegendStructures.MetaType)
                     .GhostReset()
                 End With
@@ -50,7 +50,7 @@ Partial Module PlotFormFactory
                 End With
             Case _FormType.DendroFrm
                 With AppHost.Forms.DendroFrm
-                    .MinValue = 0
+                    ._ghostLinePart = 0
                     .MetaSettings = CType(g.Clone(), LegendStructures.MetaType)
                     .GhostReset()
                 End With
@@ -74,7 +74,7 @@ Partial Module PlotFormFactory
                 End With
             Case _FormType.ScatPlotErrorFrm
                 With AppHost.Forms.ScatterPlotErrorFrm
-                    ._gridSize = 0
+                    ._ghostLinePart = 0
                     ._metaSettings = CType(g.Clone(), LegendStructures.MetaType)
                     .GhostReset()
                 End With

@@ -24,7 +24,7 @@ Partial Module PlotFormFactory
                     End With
                 Case ZENDEZO.Enums._FormType.ScatPlotErrorFrm
                     With AppHost.Forms.ScatterPlotErrorFrm()
-                        ._gridSize = 0
+                        ._ghostLinePart = 0
                         ._fillGroups = fillGroups.Clone()
                         .GhostReset()
                     End With
@@ -81,7 +81,7 @@ Partial Module PlotFormFactory
                 ' each other's fill groups.
                 Case ZENDEZO.Enums._FormType.BoxPlotFrm2, ZENDEZO.Enums._FormType.BoxPlotFrm1, ZENDEZO.Enums._FormType.DotPlotFrm1, ZENDEZO.Enums._FormType.DotPlotFrm2, ZENDEZO.Enums._FormType.PercentileFrm1, ZENDEZO.Enums._FormType.PercentileFrm2, ZENDEZO.Enums._FormType.DensityPlotFrm1, ZENDEZO.Enums._FormType.DensityPlotFrm2, ZENDEZO.Enums._FormType.ErrorBarFrm1, ZENDEZO.Enums._FormType.ErrorBarFrm2, ZENDEZO.Enums._FormType.HistogramFrm1, ZENDEZO.Enums._FormType.HistogramFrm2, ZENDEZO.Enums._FormType.ComboFrm1, ZENDEZO.Enums._FormType.ComboFrm2
                     With AppHost.Forms.BoxPlotFrm()
-                        ._plotCountE = 0
+                        ._ghostLinePart = 0
                         ._fillGroupSettings = fillGroups.Clone()
                         .GhostReset()
                     End With
@@ -93,7 +93,7 @@ Partial Module PlotFormFactory
                     End With
                 Case ZENDEZO.Enums._FormType.DendroFrm
                     With AppHost.Forms.DendroFrm()
-                        .MinValue = 0
+                        ._ghostLinePart = 0
                         .FillGroupSettings = fillGroups.Clone()
                         .GhostReset()
                     End With

@@ -62,7 +62,7 @@ Partial Module PlotFormFactory
                 Case _FormType.PercentileFrm1, _FormType.PercentileFrm2, _FormType.BoxPlotFrm1, _FormType.BoxPlotFrm2, _FormType.ComboFrm1, _FormType.ComboFrm2, _FormType.HistogramFrm1, _FormType.HistogramFrm2, _FormType.DotPlotFrm1, _FormType.DotPlotFrm2, _FormType.ErrorBarFrm1, _FormType.ErrorBarFrm2, _FormType.DensityPlotFrm1, _FormType.DensityPlotFrm2
                     Dim frm As BoxPlotFrm = My.Forms.BoxPlotFrm
 
-                    frm._plotCountE = 0
+                    frm._ghostLinePart = 0
                     frm._plotCountA = nReportID
                     frm._plotCountB = nAnalysisNumber
                     frm._plotCountC = nProjectID
@@ -89,7 +89,7 @@ Partial Module PlotFormFactory
                 Case _FormType.DendroFrm
                     Dim frm As DendroFrm = My.Forms.DendroFrm
 
-                    frm.MinValue = 0
+                    frm._ghostLinePart = 0
                     frm.ValueCount = nReportID
                     frm.RowCount = nAnalysisNumber
                     frm.ColumnCount = nProjectID
@@ -140,7 +140,7 @@ Partial Module PlotFormFactory
                 Case _FormType.ScatPlotErrorFrm
                     Dim frm As ScatterPlotErrorFrm = My.Forms.ScatterPlotErrorFrm
 
-                    frm._gridSize = 0
+                    frm._ghostLinePart = 0
                     frm._xBinCount = nReportID
                     frm._yBinCount = nAnalysisNumber
                     frm._zBinCount = nProjectID

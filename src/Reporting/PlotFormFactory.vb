@@ -58,7 +58,7 @@ Partial Module PlotFormFactory
                 ' further down.
                 Case ZENDEZO.Enums._FormType.BoxPlotFrm2, ZENDEZO.Enums._FormType.BoxPlotFrm1, ZENDEZO.Enums._FormType.DotPlotFrm1, ZENDEZO.Enums._FormType.DotPlotFrm2, ZENDEZO.Enums._FormType.PercentileFrm1, ZENDEZO.Enums._FormType.PercentileFrm2, ZENDEZO.Enums._FormType.DensityPlotFrm1, ZENDEZO.Enums._FormType.DensityPlotFrm2, ZENDEZO.Enums._FormType.ErrorBarFrm1, ZENDEZO.Enums._FormType.ErrorBarFrm2, ZENDEZO.Enums._FormType.HistogramFrm1, ZENDEZO.Enums._FormType.HistogramFrm2, ZENDEZO.Enums._FormType.ComboFrm1, ZENDEZO.Enums._FormType.ComboFrm2
                     With AppContext.FormFactory.GetBoxPlotFrm()
-                        ._plotCountE = 0
+                        ._ghostLinePart = 0
                         ._horizontalAxisParms = xAxisParms.Clone
                         ._verticalAxisParms = yAxisParms.Clone
 
@@ -76,7 +76,7 @@ Partial Module PlotFormFactory
                     End With
                 Case ZENDEZO.Enums._FormType.DendroFrm
                     With AppContext.FormFactory.GetDendroFrm()
-                        .MinValue = 0
+                        ._ghostLinePart = 0
                         .XAxisParams = xAxisParms.Clone
                         .YAxisParams = yAxisParms.Clone
 
@@ -110,7 +110,7 @@ Partial Module PlotFormFactory
                     End With
                 Case ZENDEZO.Enums._FormType.ScatPlotErrorFrm
                     With AppContext.FormFactory.GetScatterPlotErrorFrm()
-                        ._gridSize = 0
+                        ._ghostLinePart = 0
                         ._xAxisParams = xAxisParms.Clone
                         ._yAxisParams = yAxisParms.Clone
 

@@ -6,7 +6,7 @@ Partial Public NotInheritable Class BoxPlotFrm
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Opens the line style editor for whichever split button was clicked. LastActionCode is
+    ''' Opens the line style editor for whichever split button was clicked. _ghostAction is
     ''' recorded first, and the plot is refreshed afterwards.
     ''' </summary>
     Private Sub OnLineStyleButtonClick(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -18,90 +18,90 @@ Partial Public NotInheritable Class BoxPlotFrm
         Select Case CType(sender, SplitButton).Name
 
             Case AxisLineSB0.Name
-                LastActionCode = 301
+                _ghostAction = 301
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55254), AxisLineSB0, _boxPlot.Axis(0).Line, _boxPlot.Axis(0).LineAddEnds, CurrentFormType)
             Case AxisLineSB1.Name
-                LastActionCode = 302
+                _ghostAction = 302
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55297), AxisLineSB1, _boxPlot.Axis(1).Line, _boxPlot.Axis(1).LineAddEnds, CurrentFormType)
             Case AxisLineSB2.Name
-                LastActionCode = 303
+                _ghostAction = 303
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55342), AxisLineSB2, _boxPlot.Axis(2).Line, _boxPlot.Axis(2).LineAddEnds, CurrentFormType)
             Case AxisLineSB3.Name
-                LastActionCode = 304
+                _ghostAction = 304
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55383), AxisLineSB3, _boxPlot.Axis(3).Line, _boxPlot.Axis(3).LineAddEnds, CurrentFormType)
 
             Case ConnectBetweenBoxSB0.Name
-                LastActionCode = 570
+                _ghostAction = 570
                 ' Grp is set to 0 before the dialog opens, so the editor always receives this line
                 ' with Grp 0.
                 _boxPlot.Box.Side(0).ConnectBetween.Line.Grp = 0
                 Txt = StringTable.ReadString(114575)
                 AxisHelper.ShowLineStyleDialog(Txt, ConnectBetweenBoxSB0, _boxPlot.Box.Side(0).ConnectBetween.Line, _boxPlot.Box.Side(0).ConnectBetween.LineAddEnds, CurrentFormType)
             Case ConnectBetweenBoxSB1.Name
-                LastActionCode = 571
+                _ghostAction = 571
                 _boxPlot.Box.ConnectBetween50.Line.Grp = 0
                 Txt = StringTable.ReadString(114664)
                 AxisHelper.ShowLineStyleDialog(Txt, ConnectBetweenBoxSB1, _boxPlot.Box.ConnectBetween50.Line, _boxPlot.Box.ConnectBetween50.LineAddEnds, CurrentFormType)
             Case ConnectBetweenBoxSB50.Name
-                LastActionCode = 572
+                _ghostAction = 572
                 _boxPlot.Box.Side(1).ConnectBetween.Line.Grp = 0
                 Txt = StringTable.ReadString(114745)
                 AxisHelper.ShowLineStyleDialog(Txt, ConnectBetweenBoxSB50, _boxPlot.Box.Side(1).ConnectBetween.Line, _boxPlot.Box.Side(1).ConnectBetween.LineAddEnds, CurrentFormType)
             Case ConnectBetweenBoxMeanSB.Name
-                LastActionCode = 573
+                _ghostAction = 573
                 _boxPlot.Box.ConnectBetweenMeans.Line.Grp = 0
                 Txt = StringTable.ReadString(88694)
                 AxisHelper.ShowLineStyleDialog(Txt, ConnectBetweenBoxMeanSB, _boxPlot.Box.ConnectBetweenMeans.Line, _boxPlot.Box.ConnectBetweenMeans.LineAddEnds, CurrentFormType)
 
             Case GridCB1.Name
-                LastActionCode = 305
+                _ghostAction = 305
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88771), GridCB1, _boxPlot.Axis(0).GridMajor.Line, _boxPlot.Axis(0).GridMajor.LineAddEnds, CurrentFormType)
                 ' Axis 1 takes a Clone() of axis 0's major grid line only after the dialog closes,
                 ' so it gets the style just chosen. Moving this above the dialog would copy the
                 ' old style.
                 _boxPlot.Axis(1).GridMajor.Line = CType(_boxPlot.Axis(0).GridMajor.Line.Clone(), LegendStructures.LineGroupsStructure)
             Case GridCB2.Name
-                LastActionCode = 306
+                _ghostAction = 306
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88852), GridCB2, _boxPlot.Axis(0).GridMinor.Line, _boxPlot.Axis(0).GridMinor.LineAddEnds, CurrentFormType)
                 ' Axis 1 follows axis 0 for the minor grid line, copied after the dialog.
                 _boxPlot.Axis(1).GridMinor.Line = CType(_boxPlot.Axis(0).GridMinor.Line.Clone(), LegendStructures.LineGroupsStructure)
             Case GridCB3.Name
-                LastActionCode = 307
+                _ghostAction = 307
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88933), GridCB3, _boxPlot.Axis(3).GridMajor.Line, _boxPlot.Axis(3).GridMajor.LineAddEnds, CurrentFormType)
                 ' Axis 2 mirrors axis 3's major grid line the same way. The copy must follow the
                 ' dialog.
                 _boxPlot.Axis(2).GridMajor.Line = CType(_boxPlot.Axis(3).GridMajor.Line.Clone(), LegendStructures.LineGroupsStructure)
             Case GridCB4.Name
-                LastActionCode = 308
+                _ghostAction = 308
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88990), GridCB4, _boxPlot.Axis(3).GridMinor.Line, _boxPlot.Axis(3).GridMinor.LineAddEnds, CurrentFormType)
                 ' Axis 2 follows axis 3 for the minor grid line, copied after the dialog.
                 _boxPlot.Axis(2).GridMinor.Line = CType(_boxPlot.Axis(3).GridMinor.Line.Clone(), LegendStructures.LineGroupsStructure)
 
             Case GridLine1SB0.Name
-                LastActionCode = 309
+                _ghostAction = 309
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89132), GridLine1SB0, _boxPlot.GridLine1(1).Line, _boxPlot.GridLine1(1).LineAddEnds, CurrentFormType)
             Case GridLine1SB1.Name
-                LastActionCode = 310
+                _ghostAction = 310
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89211), GridLine1SB1, _boxPlot.GridLine2(1).Line, _boxPlot.GridLine2(1).LineAddEnds, CurrentFormType)
 
             Case GridLine0SB3.Name
-                LastActionCode = 311
+                _ghostAction = 311
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89132), GridLine0SB3, _boxPlot.GridLine1(0).Line, _boxPlot.GridLine1(0).LineAddEnds, CurrentFormType)
             Case GridLine0SB2.Name
-                LastActionCode = 312
+                _ghostAction = 312
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89290), GridLine0SB2, _boxPlot.GridLine2(0).Line, _boxPlot.GridLine2(0).LineAddEnds, CurrentFormType)
             Case PgBgndSB.Name
-                LastActionCode = 329
+                _ghostAction = 329
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55907), PgBgndSB, _boxPlot.PlotData.BackgroundFrame, _boxPlot.PlotData.BackgroundFrameAddEnds, CurrentFormType)
             Case LegendBdrSB.Name
-                LastActionCode = 319
+                _ghostAction = 319
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55964), LegendBdrSB, _boxPlot.Legend.Frame, _boxPlot.Legend.FrameAddEnds, CurrentFormType)
             Case LineSB.Name
                 ' The combo is zero-based and Line is indexed from one. For example, the third
                 ' entry (index 2) edits Line(3) and puts "3" in the dialog title. With nothing
                 ' selected, SelectedIndex is -1 and Res0 becomes 0.
                 Res0 = VariableLinesCmb.SelectedIndex + 1
-                LastActionCode = 320
+                _ghostAction = 320
                 AxisHelper.ShowLineStyleDialog(StringTable.ReadString(56013) + Res0.ToString + StringTable.ReadString(55239), LineSB, _boxPlot.Line(Res0).Line, _boxPlot.Line(Res0).LineAddEnds, CurrentFormType)
         End Select
         ' The refresh runs after every click, even when no case matched.
@@ -142,13 +142,13 @@ Partial Public NotInheritable Class BoxPlotFrm
 
         Select Case CType(sender, SplitButton).Name
             Case PgBgndFillSB.Name
-                LastActionCode = 44
+                _ghostAction = 44
                 PlotRenderer3.EditFill(PgBgndFillSB, _boxPlot.PlotData.BackgroundFill, CurrentFormType)
             Case SymbolInteriorSB0.Name
-                LastActionCode = 45
+                _ghostAction = 45
                 PlotRenderer3.EditFill(SymbolInteriorSB0, _boxPlot.PlotData.InteriorFill, CurrentFormType)
             Case LegendBkgdSB.Name
-                LastActionCode = 43
+                _ghostAction = 43
                 PlotRenderer3.EditFill(LegendBkgdSB, _boxPlot.Legend.Fill, CurrentFormType)
         End Select
 
@@ -192,7 +192,7 @@ Partial Public NotInheritable Class BoxPlotFrm
 
             Case LineTypeSB0.Name
                 Res = SymbolComboCmb.SelectedIndex + 1
-                LastActionCode = 46
+                _ghostAction = 46
                 ' SelectedSymbolIndex is set before the editor opens, using the same one-based
                 ' group number.
                 SelectedSymbolIndex = Res
@@ -206,7 +206,7 @@ Partial Public NotInheritable Class BoxPlotFrm
                 Else
                     Txt = StringTable.ReadString(89408) + Group.ToString
                 End If
-                LastActionCode = 47
+                _ghostAction = 47
                 SelectedSymbolIndex = Group
         End Select
         RunBackgroundUpdate()

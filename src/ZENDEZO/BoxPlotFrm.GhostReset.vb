@@ -4,8 +4,8 @@ Namespace ZENDEZO
 Partial Public Class BoxPlotFrm
 	Inherits System.Windows.Forms.Form
 	''' <summary>
-	''' Writes the stored snapshot for the element named by LastActionCode back into _boxPlot, then
-	''' redraws. Only the one element that code names is restored, so LastActionCode and the
+	''' Writes the stored snapshot for the element named by _ghostAction back into _boxPlot, then
+	''' redraws. Only the one element that code names is restored, so _ghostAction and the
 	''' matching snapshot field must both describe the same edit when this runs.
 	''' </summary>
 	Public Sub GhostReset()
@@ -25,7 +25,7 @@ Partial Public Class BoxPlotFrm
 		' A code with no matching Case restores nothing, but RunBackgroundUpdate still runs at the
 		' end. Codes are unique across all Cases, so the order of the Cases does not change which
 		' one runs.
-		Select Case LastActionCode
+		Select Case _ghostAction
 			'Labels
 			Case Is = 1
                 ' Title slots are not in code order. Codes 1, 3, 5 and 7 write Title1 slots 2, 3,
@@ -198,31 +198,31 @@ Partial Public Class BoxPlotFrm
 			'Lines
 			'Axis Lines
 			Case Is = 301
-                ' For line elements, _plotCountE picks which snapshot is restored: 0 restores Line
+                ' For line elements, _ghostLinePart picks which snapshot is restored: 0 restores Line
                 ' from _lineGroupSettings and 1 restores LineAddEnds from _lineAddEnds. Any other
                 ' value restores nothing.
-                Select Case _plotCountE
+                Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.Axis(0).Line = _lineGroupSettings.Clone
 					Case Is = 1
                         _boxPlot.Axis(0).LineAddEnds = _lineAddEnds.Clone
 				End Select
 			Case Is = 302
-                Select Case _plotCountE
+                Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.Axis(1).Line = _lineGroupSettings.Clone
 					Case Is = 1
                         _boxPlot.Axis(1).LineAddEnds = _lineAddEnds.Clone
 				End Select
 			Case Is = 303
-                Select Case _plotCountE
+                Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.Axis(2).Line = _lineGroupSettings.Clone
 					Case Is = 1
                         _boxPlot.Axis(2).LineAddEnds = _lineAddEnds.Clone
 				End Select
 			Case Is = 304
-                Select Case _plotCountE
+                Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.Axis(3).Line = _lineGroupSettings.Clone
 					Case Is = 1
@@ -232,7 +232,7 @@ Partial Public Class BoxPlotFrm
 			Case Is = 305
                 ' One gridline snapshot is written into both axes of the pair, so both axes end up
                 ' with identical gridline settings after a reset.
-                Select Case _plotCountE
+                Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.Axis(0).GridMajor.Line = _lineGroupSettings.Clone
                         _boxPlot.Axis(1).GridMajor.Line = _lineGroupSettings.Clone
@@ -241,7 +241,7 @@ Partial Public Class BoxPlotFrm
                         _boxPlot.Axis(1).GridMajor.LineAddEnds = _lineAddEnds.Clone
 				End Select
 			Case Is = 306
-                Select Case _plotCountE
+                Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.Axis(0).GridMinor.Line = _lineGroupSettings.Clone
                         _boxPlot.Axis(1).GridMinor.Line = _lineGroupSettings.Clone
@@ -250,7 +250,7 @@ Partial Public Class BoxPlotFrm
                         _boxPlot.Axis(1).GridMinor.LineAddEnds = _lineAddEnds.Clone
 				End Select
 			Case Is = 307
-                Select Case _plotCountE
+                Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.Axis(3).GridMajor.Line = _lineGroupSettings.Clone
                         _boxPlot.Axis(2).GridMajor.Line = _lineGroupSettings.Clone
@@ -259,7 +259,7 @@ Partial Public Class BoxPlotFrm
                         _boxPlot.Axis(2).GridMajor.LineAddEnds = _lineAddEnds.Clone
 				End Select
 			Case Is = 308
-                Select Case _plotCountE
+                Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.Axis(3).GridMinor.Line = _lineGroupSettings.Clone
                         _boxPlot.Axis(2).GridMinor.Line = _lineGroupSettings.Clone
@@ -268,7 +268,7 @@ Partial Public Class BoxPlotFrm
                         _boxPlot.Axis(2).GridMinor.LineAddEnds = _lineAddEnds.Clone
 				End Select
 			Case Is = 309
-                Select Case _plotCountE
+                Select Case _ghostLinePart
 					Case Is = 0
                         ' Code 309 restores slot 1 and code 311 restores slot 0 of GridLine1.
                         ' Codes 310 and 312 do the same for GridLine2.
@@ -277,42 +277,42 @@ Partial Public Class BoxPlotFrm
                         _boxPlot.GridLine1(1).LineAddEnds = _lineAddEnds.Clone
 				End Select
 			Case Is = 310
-                Select Case _plotCountE
+                Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.GridLine2(1).Line = _lineGroupSettings.Clone
 					Case Is = 1
                         _boxPlot.GridLine2(1).LineAddEnds = _lineAddEnds.Clone
 				End Select
 			Case Is = 311
-                Select Case _plotCountE
+                Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.GridLine1(0).Line = _lineGroupSettings.Clone
 					Case Is = 1
                         _boxPlot.GridLine1(0).LineAddEnds = _lineAddEnds.Clone
 				End Select
 			Case Is = 312
-                Select Case _plotCountE
+                Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.GridLine2(0).Line = _lineGroupSettings.Clone
 					Case Is = 1
                         _boxPlot.GridLine2(0).LineAddEnds = _lineAddEnds.Clone
 				End Select
 			Case Is = 313
-                Select Case _plotCountE
+                Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.Grid75.Line = _lineGroupSettings.Clone
 					Case Is = 1
                         _boxPlot.Grid75.LineAddEnds = _lineAddEnds.Clone
 				End Select
 			Case Is = 314
-                Select Case _plotCountE
+                Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.Grid50.Line = _lineGroupSettings.Clone
 					Case Is = 1
                         _boxPlot.Grid50.LineAddEnds = _lineAddEnds.Clone
 				End Select
 			Case Is = 315
-                Select Case _plotCountE
+                Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.Grid25.Line = _lineGroupSettings.Clone
 					Case Is = 1
@@ -337,7 +337,7 @@ Partial Public Class BoxPlotFrm
 			Case Is = 462
                 _boxPlot.DataLabel = _textLineSettings.Clone
 			Case Is = 501
-                Select Case _plotCountE
+                Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.Box.Side(0).BorderLine.Line = _lineGroupSettings.Clone
 					Case Is = 1
@@ -348,7 +348,7 @@ Partial Public Class BoxPlotFrm
 			Case Is = 503
                 _boxPlot.Box.Side(1).BoxFill = _fillGroupSettings.Clone
 			Case Is = 504
-                Select Case _plotCountE
+                Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.MedianLine.Line = _lineGroupSettings.Clone
 					Case Is = 1
@@ -357,28 +357,28 @@ Partial Public Class BoxPlotFrm
 			Case Is = 506
                 _boxPlot.MedianSymbols = _symbolGroupSettings.Clone
 			Case Is = 507
-                Select Case _plotCountE
+                Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.Box.Side(0).Whisker.Line = _lineGroupSettings.Clone
 					Case Is = 1
                         _boxPlot.Box.Side(0).Whisker.LineAddEnds = _lineAddEnds.Clone
 				End Select
 			Case Is = 508
-                Select Case _plotCountE
+                Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.Box.Side(0).Crossbar.Line = _lineGroupSettings.Clone
 					Case Is = 1
                         _boxPlot.Box.Side(0).Crossbar.LineAddEnds = _lineAddEnds.Clone
 				End Select
 			Case Is = 509
-                Select Case _plotCountE
+                Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.Box.Side(1).Whisker.Line = _lineGroupSettings.Clone
 					Case Is = 1
                         _boxPlot.Box.Side(1).Whisker.LineAddEnds = _lineAddEnds.Clone
 				End Select
 			Case Is = 510
-                Select Case _plotCountE
+                Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.Box.Side(1).Crossbar.Line = _lineGroupSettings.Clone
 					Case Is = 1
@@ -393,14 +393,14 @@ Partial Public Class BoxPlotFrm
 			Case Is = 514
                 _boxPlot.Box.Side(1).OutlierSevereSymbols = _symbolGroupSettings.Clone
 			Case Is = 515
-                Select Case _plotCountE
+                Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.Box.Side(1).BorderLine.Line = _lineGroupSettings.Clone
 					Case Is = 1
                         _boxPlot.Box.Side(1).BorderLine.LineAddEnds = _lineAddEnds.Clone
 				End Select
 			Case Is = 520
-                ' Codes 520 to 525 always restore Line and never read _plotCountE, unlike 501, 507
+                ' Codes 520 to 525 always restore Line and never read _ghostLinePart, unlike 501, 507
                 ' to 510 and 515, which reach the same elements.
                 _boxPlot.Box.Side(0).BorderLine.Line = _lineGroupSettings.Clone
 			Case Is = 521
@@ -416,28 +416,28 @@ Partial Public Class BoxPlotFrm
 			Case Is = 527
                 _boxPlot.DotPlot = _symbolGroupSettings.Clone
 			Case Is = 570
-				Select Case _plotCountE
+				Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.Box.Side(0).ConnectBetween.Line = _lineGroupSettings.Clone
 					Case Is = 1
                         _boxPlot.Box.Side(0).ConnectBetween.LineAddEnds = _lineAddEnds.Clone
 				End Select
 			Case Is = 571
-				Select Case _plotCountE
+				Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.Box.ConnectBetween50.Line = _lineGroupSettings.Clone
 					Case Is = 1
                         _boxPlot.Box.ConnectBetween50.LineAddEnds = _lineAddEnds.Clone
 				End Select
 			Case Is = 572
-				Select Case _plotCountE
+				Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.Box.Side(1).ConnectBetween.Line = _lineGroupSettings.Clone
 					Case Is = 1
                         _boxPlot.Box.Side(1).ConnectBetween.LineAddEnds = _lineAddEnds.Clone
 				End Select
 			Case Is = 573
-				Select Case _plotCountE
+				Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.Box.ConnectBetweenMeans.Line = _lineGroupSettings.Clone
 					Case Is = 1
@@ -446,7 +446,7 @@ Partial Public Class BoxPlotFrm
 
 			' Codes 530, 531 and 532 restore the same targets as 570, 571 and 572.
 			Case Is = 530
-				Select Case _plotCountE
+				Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.Box.Side(0).ConnectBetween.Line = _lineGroupSettings.Clone
 					Case Is = 1
@@ -454,7 +454,7 @@ Partial Public Class BoxPlotFrm
 				End Select
 
 			Case Is = 531
-				Select Case _plotCountE
+				Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.Box.ConnectBetween50.Line = _lineGroupSettings.Clone
 					Case Is = 1
@@ -462,7 +462,7 @@ Partial Public Class BoxPlotFrm
 				End Select
 
 			Case Is = 532
-				Select Case _plotCountE
+				Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.Box.Side(1).ConnectBetween.Line = _lineGroupSettings.Clone
 					Case Is = 1
@@ -470,7 +470,7 @@ Partial Public Class BoxPlotFrm
 				End Select
 
 			Case Is = 533
-				Select Case _plotCountE
+				Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.Box.Side(0).ConnectWithin.Line = _lineGroupSettings.Clone
 					Case Is = 1
@@ -478,7 +478,7 @@ Partial Public Class BoxPlotFrm
 				End Select
 
 			Case Is = 534
-				Select Case _plotCountE
+				Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.Box.ConnectWithin50.Line = _lineGroupSettings.Clone
 					Case Is = 1
@@ -486,7 +486,7 @@ Partial Public Class BoxPlotFrm
 				End Select
 
 			Case Is = 535
-				Select Case _plotCountE
+				Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.Box.Side(1).ConnectWithin.Line = _lineGroupSettings.Clone
 					Case Is = 1
@@ -497,7 +497,7 @@ Partial Public Class BoxPlotFrm
 			Case Is = 537
                 _boxPlot.HP.Histo.FillG = _fillGroupSettings.Clone
 			Case Is = 538
-				Select Case _plotCountE
+				Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.Density.Border.Line = _lineGroupSettings.Clone
 					Case Is = 1
@@ -505,7 +505,7 @@ Partial Public Class BoxPlotFrm
 				End Select
 
 			Case Is = 539
-				Select Case _plotCountE
+				Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.HP.Histo.Border.Line = _lineGroupSettings.Clone
 					Case Is = 1
@@ -515,9 +515,9 @@ Partial Public Class BoxPlotFrm
 			Case Is = 541, 542, 543, 544, 545, 546, 547, 548, 549, 550, 551, 552, 553, 554, 555
                 ' The code minus 540 selects the segment: 541 restores Seg(1) and 555 restores
                 ' Seg(15).
-                _boxPlot.PTile.Seg(LastActionCode - 540).FillGroups = _fillGroupSettings.Clone
+                _boxPlot.PTile.Seg(_ghostAction - 540).FillGroups = _fillGroupSettings.Clone
 			Case Is = 556
-				Select Case _plotCountE
+				Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.PTile.OutLine.Line = _lineGroupSettings.Clone
 					Case Is = 1
@@ -525,7 +525,7 @@ Partial Public Class BoxPlotFrm
 				End Select
 
 			Case Is = 557
-				Select Case _plotCountE
+				Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.ErrBar.Border.Line = _lineGroupSettings.Clone
 					Case Is = 1
@@ -533,7 +533,7 @@ Partial Public Class BoxPlotFrm
 				End Select
 
 			Case Is = 558
-				Select Case _plotCountE
+				Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.ErrBar.Line.Line = _lineGroupSettings.Clone
 					Case Is = 1
@@ -549,7 +549,7 @@ Partial Public Class BoxPlotFrm
 			Case Is = 560
                 _boxPlot.ErrBar.Fill = _fillGroupSettings.Clone
 			Case Is = 561
-				Select Case _plotCountE
+				Select Case _ghostLinePart
 					Case Is = 0
                         ' Code 561 restores the same target as 573.
                         _boxPlot.Box.ConnectBetweenMeans.Line = _lineGroupSettings.Clone
@@ -557,7 +557,7 @@ Partial Public Class BoxPlotFrm
                         _boxPlot.Box.ConnectBetweenMeans.LineAddEnds = _lineAddEnds.Clone
 				End Select
 			Case Is = 562
-				Select Case _plotCountE
+				Select Case _ghostLinePart
 					Case Is = 0
                         _boxPlot.Box.ConnectWithinMeans.Line = _lineGroupSettings.Clone
 					Case Is = 1

@@ -1170,7 +1170,7 @@ Namespace ZENDEZO
         ''' Reads 0 until first assigned, so 0 cannot be told apart from an action that has never
         ''' been set.
         ''' </summary>
-        Private LastActionCode As Integer
+        Private _ghostAction As Integer
 
         ''' <summary>
         ''' An enum field starts at 0 whether or not the enum names a member with that value. The
@@ -1219,7 +1219,7 @@ Namespace ZENDEZO
         ''' gives NaN.
         ''' </summary>
         Friend _scaleFactor As Double
-        Friend _plotCountE As Integer
+        Friend _ghostLinePart As Integer
 
         Friend _boxPlotBorder As Reporting.LegendStructures.BorderBoxPlotType
         Friend _dotPlotBorder As Reporting.LegendStructures.BorderDotPlotType

@@ -15,24 +15,24 @@ Partial Public NotInheritable Class DendroFrm
 		' Buttons are matched by Name, so each button wired to this handler needs a unique name. A
 		' name that matches no branch skips all editing, but SaveEditCopy still runs.
 		If btnName = Me.SplitButton01.Name Then
-			_chartIndex = 301
+			_ghostAction = 301
 			ColorName = StringTable.ReadString(55254)
 			AxisHelper.ShowLineStyleDialog(ColorName, Me.SplitButton01, _dendro.Axis(0).Line, _dendro.Axis(0).LineAddEnds, FormType)
 		ElseIf btnName = Me.SplitButton10.Name Then
-			_chartIndex = 302
+			_ghostAction = 302
 			ColorName = StringTable.ReadString(55297)
 			AxisHelper.ShowLineStyleDialog(ColorName, Me.SplitButton10, _dendro.Axis(1).Line, _dendro.Axis(1).LineAddEnds, FormType)
 		ElseIf btnName = Me.SplitButton11.Name Then
-			_chartIndex = 303
+			_ghostAction = 303
 			ColorName = StringTable.ReadString(55342)
 			AxisHelper.ShowLineStyleDialog(ColorName, Me.SplitButton11, _dendro.Axis(2).Line, _dendro.Axis(2).LineAddEnds, FormType)
 		ElseIf btnName = Me.SplitButton02.Name Then
-			_chartIndex = 304
+			_ghostAction = 304
 			ColorName = StringTable.ReadString(55383)
 			AxisHelper.ShowLineStyleDialog(ColorName, Me.SplitButton02, _dendro.Axis(3).Line, _dendro.Axis(3).LineAddEnds, FormType)
 			''    GridLinesMajor1
 		ElseIf btnName = Me.SplitButton06.Name Then
-			_chartIndex = 305
+			_ghostAction = 305
 			ColorName = StringTable.ReadString(88771)
 			AxisHelper.ShowLineStyleDialog(ColorName, Me.SplitButton06, _dendro.Axis(0).GridMajor.Line, _dendro.Axis(0).GridMajor.LineAddEnds, FormType)
 			' Axis 1 gets a clone of axis 0's major grid line after the dialog, so both axes draw
@@ -41,54 +41,54 @@ Partial Public NotInheritable Class DendroFrm
 			_dendro.Axis(1).GridMajor.Line = CType(_dendro.Axis(0).GridMajor.Line.Clone(), LegendStructures.LineGroupsStructure)
 			''    GridLinesMinor1
 		ElseIf btnName = Me.SplitButton05.Name Then
-			_chartIndex = 306
+			_ghostAction = 306
 			ColorName = StringTable.ReadString(88852)
 			AxisHelper.ShowLineStyleDialog(ColorName, Me.SplitButton05, _dendro.Axis(0).GridMinor.Line, _dendro.Axis(0).GridMinor.LineAddEnds, FormType)
 			' As with the major grid, axis 1's minor grid line is replaced by a clone of axis 0's.
 			_dendro.Axis(1).GridMinor.Line = CType(_dendro.Axis(0).GridMinor.Line.Clone(), LegendStructures.LineGroupsStructure)
 			''    GridLinesMajor2
 		ElseIf btnName = Me.SplitButton09.Name Then
-			_chartIndex = 307
+			_ghostAction = 307
 			ColorName = StringTable.ReadString(88933)
 			AxisHelper.ShowLineStyleDialog(ColorName, Me.SplitButton09, _dendro.Axis(3).GridMajor.Line, _dendro.Axis(3).GridMajor.LineAddEnds, FormType)
 			' Here the copy runs the other way: axis 3 is edited and axis 2 receives the clone.
 			_dendro.Axis(2).GridMajor.Line = CType(_dendro.Axis(3).GridMajor.Line.Clone(), LegendStructures.LineGroupsStructure)
 			''    GridLinesMinor2
 		ElseIf btnName = Me.OptionsSplitButton.Name Then
-			_chartIndex = 308
+			_ghostAction = 308
 			ColorName = StringTable.ReadString(88990)
 			AxisHelper.ShowLineStyleDialog(ColorName, Me.OptionsSplitButton, _dendro.Axis(3).GridMinor.Line, _dendro.Axis(3).GridMinor.LineAddEnds, FormType)
 			' Axis 2's minor grid line is replaced by a clone of axis 3's.
 			_dendro.Axis(2).GridMinor.Line = CType(_dendro.Axis(3).GridMinor.Line.Clone(), LegendStructures.LineGroupsStructure)
 			''    GraphOutline2
 		ElseIf btnName = Me.SplitButton04.Name Then
-			_chartIndex = 309
+			_ghostAction = 309
 			ColorName = StringTable.ReadString(89132)
 			AxisHelper.ShowLineStyleDialog(ColorName, Me.SplitButton04, _dendro.GridLine1(1).Line, _dendro.GridLine1(1).LineAddEnds, FormType)
 			''    GraphOutline2B
 		ElseIf btnName = Me.SplitButton03.Name Then
-			_chartIndex = 310
+			_ghostAction = 310
 			ColorName = StringTable.ReadString(89211)
 			AxisHelper.ShowLineStyleDialog(ColorName, Me.SplitButton03, _dendro.GridLine2(1).Line, _dendro.GridLine2(1).LineAddEnds, FormType)
 			''    GraphOutline1
 		ElseIf btnName = Me.SplitButton08.Name Then
-			_chartIndex = 311
+			_ghostAction = 311
 			' GraphOutline1 and GraphOutline2 share the same title string.
 			ColorName = StringTable.ReadString(89132)
 			AxisHelper.ShowLineStyleDialog(ColorName, Me.SplitButton08, _dendro.GridLine1(0).Line, _dendro.GridLine1(0).LineAddEnds, FormType)
 			''    GraphOutline1B
 		ElseIf btnName = Me.SplitButton07.Name Then
-			_chartIndex = 312
+			_ghostAction = 312
 			ColorName = StringTable.ReadString(89290)
 			AxisHelper.ShowLineStyleDialog(ColorName, Me.SplitButton07, _dendro.GridLine2(0).Line, _dendro.GridLine2(0).LineAddEnds, FormType)
 			''    Outside
 		ElseIf btnName = Me.OutsideLine.Name Then
-			_chartIndex = 329
+			_ghostAction = 329
 			ColorName = StringTable.ReadString(55907)
 			AxisHelper.ShowLineStyleDialog(ColorName, Me.OutsideLine, _dendro.PlotData.BackgroundFrame, _dendro.PlotData.BackgroundFrameAddEnds, FormType)
 			''    InsideMapFrame
 		ElseIf btnName = Me.PrimarySplitButton.Name Then
-			_chartIndex = 319
+			_ghostAction = 319
 			ColorName = StringTable.ReadString(55964)
 			AxisHelper.ShowLineStyleDialog(ColorName, Me.PrimarySplitButton, _dendro.Legend.Frame, _dendro.Legend.FrameAddEnds, FormType)
 			''   Plot Symbols
@@ -97,12 +97,12 @@ Partial Public NotInheritable Class DendroFrm
 			' the third item (index 2) edits Line(3) with "3" in the title. With no selection,
 			' SelectedIndex is -1, so Index is 0.
 			Index = Me.CheckedListFourth.SelectedIndex + 1
-			_chartIndex = 320
+			_ghostAction = 320
 			ColorName = StringTable.ReadString(56013) + Index.ToString() + StringTable.ReadString(55239)
 			AxisHelper.ShowLineStyleDialog(ColorName, Me.SplitButtonA, _dendro.Line(Index).Line, _dendro.Line(Index).LineAddEnds, FormType)
 			''   Legend
 		ElseIf btnName = Me.SplitAction.Name Then
-			_chartIndex = 558
+			_ghostAction = 558
 			ColorName = StringTable.ReadString(163388)
 			AxisHelper.ShowLineStyleDialog(ColorName, Me.SplitAction, _dendro.Dendro.NonClusterLine, _dendro.Dendro.NonClusterLineAddEnds, FormType)
 		End If
@@ -149,16 +149,16 @@ Partial Public NotInheritable Class DendroFrm
 		Btn = DirectCast(sender, RenlevoControls.SplitButton)
 		Dim BtnName As String = Btn.Name
 		If BtnName = Me.SplitButton2.Name Then
-			_chartIndex = 44
+			_ghostAction = 44
 			PlotRenderer3.EditFill(Me.SplitButton2, _dendro.PlotData.BackgroundFill, FormType)
 		ElseIf BtnName = Me.SplitButton12.Name Then
-			_chartIndex = 45
+			_ghostAction = 45
 			PlotRenderer3.EditFill(Me.SplitButton12, _dendro.PlotData.InteriorFill, FormType)
 		ElseIf BtnName = Me.SecondarySplitButton.Name Then
-			_chartIndex = 43
+			_ghostAction = 43
 			PlotRenderer3.EditFill(Me.SecondarySplitButton, _dendro.Legend.Fill, FormType)
 		ElseIf BtnName = Me.PrintSplitButton.Name Then
-			_chartIndex = 559
+			_ghostAction = 559
 			PlotRenderer3.EditFill(Me.PrintSplitButton, _dendro.Dendro.NonClusterFill, FormType)
 		End If
 		RunAnalysis()
@@ -201,7 +201,7 @@ Partial Public NotInheritable Class DendroFrm
 		Dim BtnName As String = Btn.Name
 		If BtnName = Me.SplitButton1.Name Then
 			Index = Me.CheckedListFifth.SelectedIndex + 1
-			_chartIndex = 46
+			_ghostAction = 46
 			' Records which group was edited. The Else branch stores the number taken from the
 			' button name instead.
 			_dendroCount1 = Index
@@ -215,7 +215,7 @@ Partial Public NotInheritable Class DendroFrm
 			Else
 				ColorName = StringTable.ReadString(89408) + PlotType.ToString()
 			End If
-			_chartIndex = 47
+			_ghostAction = 47
 			_dendroCount1 = PlotType
 		End If
 		RunAnalysis()

@@ -5,7 +5,7 @@ Partial Public NotInheritable Class DendroFrm
 	Inherits System.Windows.Forms.Form
 
 	''' <summary>
-	''' Writes the held copy of the chart element chosen by _chartIndex back into _dendro, then
+	''' Writes the held copy of the chart element chosen by _ghostAction back into _dendro, then
 	''' refreshes through ResetChanges. Each branch assigns Clone() of the held settings, cast back
 	''' to the type of that element.
 	''' </summary>
@@ -15,7 +15,7 @@ Partial Public NotInheritable Class DendroFrm
 		
 		' An index with no case here, such as 0, 23, 25, 37 or 47, restores nothing, but
 		' ResetChanges still runs.
-		Select Case _chartIndex
+		Select Case _ghostAction
 			
 			Case 1
 				' Odd cases restore Title1 and even cases restore Title2, at indexes 2, 3, 0, 1 in
@@ -175,9 +175,9 @@ Partial Public NotInheritable Class DendroFrm
 			Case 219 To 220
 				_dendro.Meta = CType(MetaSettings.Clone(), LegendStructures.MetaType)
 			Case 301
-				' MinValue picks the part of the line element to restore: 0 restores the line
+				' _ghostLinePart picks the part of the line element to restore: 0 restores the line
 				' group and 1 restores LineAddEnds. Any other value restores nothing.
-				Select Case MinValue
+				Select Case _ghostLinePart
 					Case 0
 						_dendro.Axis(0).Line = CType(LineGroupSettings.Clone(), LegendStructures.LineGroupsStructure)
 						
@@ -185,7 +185,7 @@ Partial Public NotInheritable Class DendroFrm
 						_dendro.Axis(0).LineAddEnds = CType(LineAddEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 302
-				Select Case MinValue
+				Select Case _ghostLinePart
 					Case 0
 						_dendro.Axis(1).Line = CType(LineGroupSettings.Clone(), LegendStructures.LineGroupsStructure)
 						
@@ -193,7 +193,7 @@ Partial Public NotInheritable Class DendroFrm
 						_dendro.Axis(1).LineAddEnds = CType(LineAddEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 303
-				Select Case MinValue
+				Select Case _ghostLinePart
 					Case 0
 						_dendro.Axis(2).Line = CType(LineGroupSettings.Clone(), LegendStructures.LineGroupsStructure)
 						
@@ -201,7 +201,7 @@ Partial Public NotInheritable Class DendroFrm
 						_dendro.Axis(2).LineAddEnds = CType(LineAddEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 304
-				Select Case MinValue
+				Select Case _ghostLinePart
 					Case 0
 						_dendro.Axis(3).Line = CType(LineGroupSettings.Clone(), LegendStructures.LineGroupsStructure)
 						
@@ -209,7 +209,7 @@ Partial Public NotInheritable Class DendroFrm
 						_dendro.Axis(3).LineAddEnds = CType(LineAddEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 305
-				Select Case MinValue
+				Select Case _ghostLinePart
 					Case 0
 						' One held line group goes to the major grids of both axes, each as its
 						' own clone, so cancelling resets the pair together.
@@ -221,7 +221,7 @@ Partial Public NotInheritable Class DendroFrm
 						_dendro.Axis(1).GridMajor.LineAddEnds = CType(LineAddEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 306
-				Select Case MinValue
+				Select Case _ghostLinePart
 					Case 0
 						_dendro.Axis(0).GridMinor.Line = CType(LineGroupSettings.Clone(), LegendStructures.LineGroupsStructure)
 						_dendro.Axis(1).GridMinor.Line = CType(LineGroupSettings.Clone(), LegendStructures.LineGroupsStructure)
@@ -232,7 +232,7 @@ Partial Public NotInheritable Class DendroFrm
 			Case 307
 				' Cases 307 and 308 treat the grids of axes 3 and 2 the way 305 and 306 treat axes
 				' 0 and 1.
-				Select Case MinValue
+				Select Case _ghostLinePart
 					Case 0
 						_dendro.Axis(3).GridMajor.Line = CType(LineGroupSettings.Clone(), LegendStructures.LineGroupsStructure)
 						_dendro.Axis(2).GridMajor.Line = CType(LineGroupSettings.Clone(), LegendStructures.LineGroupsStructure)
@@ -241,7 +241,7 @@ Partial Public NotInheritable Class DendroFrm
 						_dendro.Axis(2).GridMajor.LineAddEnds = CType(LineAddEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 308
-				Select Case MinValue
+				Select Case _ghostLinePart
 					Case 0
 						_dendro.Axis(3).GridMinor.Line = CType(LineGroupSettings.Clone(), LegendStructures.LineGroupsStructure)
 						_dendro.Axis(2).GridMinor.Line = CType(LineGroupSettings.Clone(), LegendStructures.LineGroupsStructure)
@@ -250,7 +250,7 @@ Partial Public NotInheritable Class DendroFrm
 						_dendro.Axis(2).GridMinor.LineAddEnds = CType(LineAddEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 309
-				Select Case MinValue
+				Select Case _ghostLinePart
 					Case 0
 						_dendro.GridLine1(1).Line = CType(LineGroupSettings.Clone(), LegendStructures.LineGroupsStructure)
 						
@@ -258,7 +258,7 @@ Partial Public NotInheritable Class DendroFrm
 						_dendro.GridLine1(1).LineAddEnds = CType(LineAddEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 310
-				Select Case MinValue
+				Select Case _ghostLinePart
 					Case 0
 						_dendro.GridLine2(1).Line = CType(LineGroupSettings.Clone(), LegendStructures.LineGroupsStructure)
 						
@@ -266,7 +266,7 @@ Partial Public NotInheritable Class DendroFrm
 						_dendro.GridLine2(1).LineAddEnds = CType(LineAddEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 311
-				Select Case MinValue
+				Select Case _ghostLinePart
 					Case 0
 						_dendro.GridLine1(0).Line = CType(LineGroupSettings.Clone(), LegendStructures.LineGroupsStructure)
 						
@@ -274,7 +274,7 @@ Partial Public NotInheritable Class DendroFrm
 						_dendro.GridLine1(0).LineAddEnds = CType(LineAddEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 312
-				Select Case MinValue
+				Select Case _ghostLinePart
 					Case 0
 						_dendro.GridLine2(0).Line = CType(LineGroupSettings.Clone(), LegendStructures.LineGroupsStructure)
 						
@@ -294,14 +294,14 @@ Partial Public NotInheritable Class DendroFrm
 			Case 329
 				_dendro.PlotData.BackgroundFrame = CType(LineGroupSettings.Clone(), LegendStructures.LineGroupsStructure)
 			Case 557
-				Select Case MinValue
+				Select Case _ghostLinePart
 					Case 0
 						_dendro.Dendro.ClusterLine.Line = CType(LineGroupSettings.Clone(), LegendStructures.LineGroupsStructure)
 					Case 1
 						_dendro.Dendro.ClusterLine.LineAddEnds = CType(LineAddEnds.Clone(), LegendStructures.LineAddEndsType)
 				End Select
 			Case 558
-				Select Case MinValue
+				Select Case _ghostLinePart
 					Case 0
 						' NonClusterLine holds the line group directly, while ClusterLine keeps it
 						' in its Line member.

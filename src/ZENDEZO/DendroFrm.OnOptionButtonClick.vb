@@ -9,7 +9,7 @@ Namespace ZENDEZO
 
         ''' <summary>
         ''' Shared click handler for the option buttons. It dispatches on the sender's Name, records
-        ''' a _chartIndex code, opens the matching editor and then refreshes through
+        ''' a _ghostAction code, opens the matching editor and then refreshes through
         ''' PopCondition_Start. Clicks are ignored until _isInitialized is set.
         ''' </summary>
         Private Sub OnOptionButtonClick(ByVal d As Object, ByVal e As System.EventArgs)
@@ -23,140 +23,140 @@ Namespace ZENDEZO
                 ' buttons with the same Name would both take the first matching case.
                 Select Case CType(d, System.Windows.Forms.Button).Name
                     Case Button04.Name
-                        _chartIndex = 101
+                        _ghostAction = 101
                         AxisHelper.EditTextLine(2, 0, "", _dendro.Labs.Title1(2), FormType)
                     Case Button06.Name
-                        _chartIndex = 102
+                        _ghostAction = 102
                         AxisHelper.EditTextLine(2, 0, "", _dendro.Labs.Title2(2), FormType)
                     Case Button05.Name
-                        _chartIndex = 103
+                        _ghostAction = 103
                         AxisHelper.EditTextLine(3, 0, "", _dendro.Labs.Title1(3), FormType)
                     Case Button03.Name
-                        _chartIndex = 104
+                        _ghostAction = 104
                         AxisHelper.EditTextLine(3, 0, "", _dendro.Labs.Title2(3), FormType)
                     Case NcButton10.Name
-                        _chartIndex = 105
+                        _ghostAction = 105
                         AxisHelper.EditTextLine(0, 1, "", _dendro.Labs.Title1(0), FormType)
                     Case NcButton08.Name
-                        _chartIndex = 106
+                        _ghostAction = 106
                         AxisHelper.EditTextLine(0, 1, "", _dendro.Labs.Title2(0), FormType)
                     Case NcButton06.Name
-                        _chartIndex = 107
+                        _ghostAction = 107
                         AxisHelper.EditTextLine(1, 1, "", _dendro.Labs.Title1(1), FormType)
                     Case NcButton04.Name
-                        _chartIndex = 108
+                        _ghostAction = 108
                         AxisHelper.EditTextLine(1, 1, "", _dendro.Labs.Title2(1), FormType)
                     Case Button02.Name
-                        _chartIndex = 109
+                        _ghostAction = 109
                         ' Orientation swaps the code between the axis pairs. With orientation 0,
                         ' axes 0 and 1 get 12 and axes 2 and 3 get 10; any other orientation
                         ' reverses this.
                         If _dendro.PlotData.Orientation = 0 Then Ax = 12 Else Ax = 10
                         AxisHelper.EditTextLine(0, Ax, "", _dendro.Axis(0).Label, FormType)
                     Case Button12.Name
-                        _chartIndex = 110
+                        _ghostAction = 110
                         If _dendro.PlotData.Orientation = 0 Then Ax = 12 Else Ax = 10
                         AxisHelper.EditTextLine(1, Ax, "", _dendro.Axis(1).Label, FormType)
                     Case Button01.Name
-                        _chartIndex = 111
+                        _ghostAction = 111
                         If _dendro.PlotData.Orientation = 0 Then Ax = 10 Else Ax = 12
                         AxisHelper.EditTextLine(2, Ax, "", _dendro.Axis(2).Label, FormType)
                     Case Button10.Name
-                        _chartIndex = 112
+                        _ghostAction = 112
                         If _dendro.PlotData.Orientation = 0 Then Ax = 10 Else Ax = 12
                         AxisHelper.EditTextLine(3, Ax, "", _dendro.Axis(3).Label, FormType)
                     Case Button07.Name
-                        _chartIndex = 113
+                        _ghostAction = 113
                         Ax = 13
                         AxisHelper.EditTextLine(0, Ax, "", _dendro.Axis(0).Ref.Label, FormType)
                     Case Button14.Name
-                        _chartIndex = 114
+                        _ghostAction = 114
                         Ax = 13
                         AxisHelper.EditTextLine(1, Ax, "", _dendro.Axis(1).Ref.Label, FormType)
                     Case Button16.Name
                         ' Reference labels on axes 0 and 1 always use 13. On axes 2 and 3 they use
                         ' 13 only when orientation is 0, and 3 otherwise.
                         If _dendro.PlotData.Orientation = 0 Then Ax = 13 Else Ax = 3
-                        _chartIndex = 115
+                        _ghostAction = 115
                         AxisHelper.EditTextLine(2, Ax, "", _dendro.Axis(2).Ref.Label, FormType)
                     Case Button08.Name
-                        _chartIndex = 116
+                        _ghostAction = 116
                         If _dendro.PlotData.Orientation = 0 Then Ax = 13 Else Ax = 3
                         AxisHelper.EditTextLine(3, Ax, "", _dendro.Axis(3).Ref.Label, FormType)
                     Case Button09.Name
-                        _chartIndex = 117
+                        _ghostAction = 117
                         AxisHelper.EditTextLine(2, 3, "", _dendro.Legend.Label, FormType)
                     Case ButtonControl1.Name
-                        _chartIndex = 118
+                        _ghostAction = 118
                         AxisHelper.EditTextLine(2, 3, "", _dendro.Legend.Label2, FormType)
 
                     ' These cases edit the same fields as the 101 to 118 cases, through the
                     ' button-bound editor and with codes starting at 1. For example, Button04 and
                     ' ButtonNc4 both edit Labs.Title1(2).
                     Case ButtonNc4.Name
-                        _chartIndex = 1
+                        _ghostAction = 1
                         AxisHelper.EditTextFormat(ButtonNc4, _dendro.Labs.Title1(2), "", FormType)
                     Case ButtonNc6.Name
-                        _chartIndex = 2
+                        _ghostAction = 2
                         AxisHelper.EditTextFormat(ButtonNc6, _dendro.Labs.Title2(2), "", FormType)
                     Case ButtonNc7.Name
-                        _chartIndex = 3
+                        _ghostAction = 3
                         AxisHelper.EditTextFormat(ButtonNc7, _dendro.Labs.Title1(3), "", FormType)
                     Case ButtonNc5.Name
-                        _chartIndex = 4
+                        _ghostAction = 4
                         AxisHelper.EditTextFormat(ButtonNc5, _dendro.Labs.Title2(3), "", FormType)
                     Case NcButton11.Name
-                        _chartIndex = 5
+                        _ghostAction = 5
                         AxisHelper.EditTextFormat(NcButton11, _dendro.Labs.Title1(0), "", FormType)
                     Case NcButton09.Name
-                        _chartIndex = 6
+                        _ghostAction = 6
                         AxisHelper.EditTextFormat(NcButton09, _dendro.Labs.Title2(0), "", FormType)
                     Case NcButton07.Name
-                        _chartIndex = 7
+                        _ghostAction = 7
                         AxisHelper.EditTextFormat(NcButton07, _dendro.Labs.Title1(1), "", FormType)
                     Case NcButton05.Name
-                        _chartIndex = 8
+                        _ghostAction = 8
                         AxisHelper.EditTextFormat(NcButton05, _dendro.Labs.Title2(1), "", FormType)
                     Case ButtonNc3.Name
-                        _chartIndex = 9
+                        _ghostAction = 9
                         AxisHelper.EditTextFormat(ButtonNc3, _dendro.Legend.Label, "", FormType)
                     Case ButtonFirst.Name
-                        _chartIndex = 34
+                        _ghostAction = 34
                         AxisHelper.EditTextFormat(ButtonFirst, _dendro.Legend.Label2, "", FormType)
 
                     Case ButtonNc13.Name
-                        _chartIndex = 10
+                        _ghostAction = 10
                         AxisHelper.EditTextFormat(ButtonNc13, _dendro.Axis(0).Ref.Label, "", FormType)
                     Case Button15.Name
-                        _chartIndex = 11
+                        _ghostAction = 11
                         AxisHelper.EditTextFormat(Button15, _dendro.Axis(1).Ref.Label, "", FormType)
                     Case Button17.Name
-                        _chartIndex = 12
+                        _ghostAction = 12
                         AxisHelper.EditTextFormat(Button17, _dendro.Axis(2).Ref.Label, "", FormType)
                     Case ButtonNc14.Name
-                        _chartIndex = 13
+                        _ghostAction = 13
                         AxisHelper.EditTextFormat(ButtonNc14, _dendro.Axis(3).Ref.Label, "", FormType)
                     Case ButtonNc8.Name
-                        _chartIndex = 14
+                        _ghostAction = 14
                         AxisHelper.EditTextFormat(ButtonNc8, _dendro.Axis(0).Label, "", FormType)
                     Case Button13.Name
-                        _chartIndex = 15
+                        _ghostAction = 15
                         AxisHelper.EditTextFormat(Button13, _dendro.Axis(1).Label, "", FormType)
                     Case ButtonNc9.Name
-                        _chartIndex = 16
+                        _ghostAction = 16
                         AxisHelper.EditTextFormat(ButtonNc9, _dendro.Axis(2).Label, "", FormType)
                     Case Button11.Name
-                        _chartIndex = 17
+                        _ghostAction = 17
                         AxisHelper.EditTextFormat(Button11, _dendro.Axis(3).Label, "", FormType)
                     Case Button4.Name
-                        _chartIndex = 18
+                        _ghostAction = 18
                         AxisHelper.EditTextFormat(Button4, _dendro.Legend.GroupLabels(0).TxT, "", FormType)
                     Case Button6.Name
-                        _chartIndex = 19
+                        _ghostAction = 19
                         ' Uses entry 0 of GLab, not the selected group.
                         AxisHelper.EditTextLine(2, 3, "", _dendro.Legend.GroupLabels(0).TxT, FormType)
                     Case Button5.Name
-                        _chartIndex = 20
+                        _ghostAction = 20
                         ' List rows are 0-based, and GroupOrder is read 1-based to get the GLab
                         ' index, so the edit follows the group, not the row. For example,
                         ' SelectedIndex 1 reads GroupOrder(2). With no selection the index is -1,
@@ -164,116 +164,116 @@ Namespace ZENDEZO
                         Ax = _dendro.Legend.GroupOrder(CheckedListThird.SelectedIndex + 1)
                         AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Symbol ", _dendro.Legend.GroupLabels(Ax).TxT, FormType)
                     Case ButtonA.Name
-                        _chartIndex = 21
+                        _ghostAction = 21
                         Ax = _dendro.Legend.GroupOrder(CheckedListThird.SelectedIndex + 1)
                         AxisHelper.EditTextFormat(ButtonA, _dendro.Legend.GroupLabels(Ax).TxT, "Group" + Ax.ToString + " Symbol-Title ", FormType)
                     Case Button8.Name
-                        _chartIndex = 26
+                        _ghostAction = 26
                         AxisHelper.EditTextFormat(Button8, _dendro.Legend.ValueLabels2(0).TxT, "", FormType)
                     Case ButtonFour.Name
-                        _chartIndex = 27
+                        _ghostAction = 27
                         ' _vLabIndexes maps rows of CheckedListSecond to VLab indexes in the same
                         ' 1-based way.
                         Ax = _vLabIndexes(CheckedListSecond.SelectedIndex + 1)
                         AxisHelper.EditTextFormat(ButtonFour, _dendro.Legend.ValueLabels2(Ax).TxT, "Group" + Ax.ToString + " Symbol-Title ", FormType)
                     Case Button7.Name
-                        _chartIndex = 28
+                        _ghostAction = 28
                         AxisHelper.EditTextLine(2, 3, "", _dendro.Legend.ValueLabels2(0).TxT, FormType)
                     Case ButtonThree.Name
-                        _chartIndex = 29
+                        _ghostAction = 29
                         Ax = _vLabIndexes(CheckedListSecond.SelectedIndex + 1)
                         AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Symbol ", _dendro.Legend.ValueLabels2(Ax).TxT, FormType)
                     Case ButtonTwo.Name
-                        _chartIndex = 30
+                        _ghostAction = 30
                         AxisHelper.EditTextFormat(ButtonTwo, _dendro.Legend.SymbolLabels(0).TxT, "", FormType)
                     Case ButtonSix.Name
-                        _chartIndex = 31
+                        _ghostAction = 31
                         ' _dendroOrderC maps rows of CheckedListFirst to SLab indexes.
                         Ax = _dendroOrderC(CheckedListFirst.SelectedIndex + 1)
                         AxisHelper.EditTextFormat(ButtonSix, _dendro.Legend.SymbolLabels(Ax).TxT, "Group" + Ax.ToString + " Symbol-Title ", FormType)
                     Case ButtonOne.Name
-                        _chartIndex = 32
+                        _ghostAction = 32
                         AxisHelper.EditTextLine(2, 3, "", _dendro.Legend.SymbolLabels(0).TxT, FormType)
                     Case ButtonFive.Name
-                        _chartIndex = 33
+                        _ghostAction = 33
                         Ax = _dendroOrderC(CheckedListFirst.SelectedIndex + 1)
                         AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Symbol ", _dendro.Legend.SymbolLabels(Ax).TxT, FormType)
 
                     Case ButtonThird.Name
-                        _chartIndex = 35
+                        _ghostAction = 35
                         Ax = _dendro.Legend.GroupOrder(CheckedListThird.SelectedIndex + 1)
                         AxisHelper.EditTextFormat(ButtonThird, _dendro.Legend.GroupLabels(Ax).Title, "", FormType)
                     Case ButtonSecond.Name
-                        _chartIndex = 36
+                        _ghostAction = 36
                         Ax = _dendro.Legend.GroupOrder(CheckedListThird.SelectedIndex + 1)
                         AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Title   ", _dendro.Legend.GroupLabels(Ax).Title, FormType)
 
                     Case ButtonFifth.Name
-                        _chartIndex = 39
+                        _ghostAction = 39
                         Ax = _vLabIndexes(CheckedListSecond.SelectedIndex + 1)
                         AxisHelper.EditTextFormat(ButtonFifth, _dendro.Legend.ValueLabels2(Ax).Title, "", FormType)
                     Case ButtonFourth.Name
-                        _chartIndex = 40
+                        _ghostAction = 40
                         Ax = _vLabIndexes(CheckedListSecond.SelectedIndex + 1)
                         AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Title   ", _dendro.Legend.ValueLabels2(Ax).Title, FormType)
                     Case ButtonSeventh.Name
-                        _chartIndex = 41
+                        _ghostAction = 41
                         Ax = _dendroOrderC(CheckedListFirst.SelectedIndex + 1)
                         AxisHelper.EditTextFormat(ButtonFifth, _dendro.Legend.SymbolLabels(Ax).Title, "", FormType)
                     Case ButtonSixth.Name
-                        _chartIndex = 42
+                        _ghostAction = 42
                         Ax = _dendroOrderC(CheckedListFirst.SelectedIndex + 1)
                         AxisHelper.EditTextLine(2, 3, "Group" + Ax.ToString + " Title   ", _dendro.Legend.SymbolLabels(Ax).Title, FormType)
 
                     Case ButtonNc11.Name
-                        _chartIndex = 201
+                        _ghostAction = 201
                         AxisHelper.EditTickmarks(0, ButtonNc11, _dendro.Axis(0).Line, _dendro.Axis(0).TickMajor, "", 0, FormType)
                     Case ButtonNc12.Name
-                        _chartIndex = 202
+                        _ghostAction = 202
                         AxisHelper.EditTickmarks(0, ButtonNc12, _dendro.Axis(0).Line, _dendro.Axis(0).TickMinor, "", 0, FormType)
                     Case NcButton02.Name
-                        _chartIndex = 203
+                        _ghostAction = 203
                         AxisHelper.EditTickmarks(0, NcButton02, _dendro.Axis(1).Line, _dendro.Axis(1).TickMajor, "", 0, FormType)
                     Case Button18.Name
-                        _chartIndex = 204
+                        _ghostAction = 204
                         AxisHelper.EditTickmarks(0, Button18, _dendro.Axis(1).Line, _dendro.Axis(1).TickMinor, "", 0, FormType)
                     Case ButtonNc10.Name
-                        _chartIndex = 205
+                        _ghostAction = 205
                         AxisHelper.EditTickmarks(0, ButtonNc10, _dendro.Axis(2).Line, _dendro.Axis(2).TickMajor, "", 1, FormType)
                     Case NcButton03.Name
-                        _chartIndex = 207
+                        _ghostAction = 207
                         AxisHelper.EditTickmarks(0, NcButton03, _dendro.Axis(3).Line, _dendro.Axis(3).TickMajor, "", 1, FormType)
 
                     ' Opens the number-format editor for the reference format of axis 0. OkButton
                     ' below does the same for axis 1.
                     Case CancelButton.Name
-                        _chartIndex = 209
+                        _ghostAction = 209
                         AxisHelper.EditNumberFormat("", _dendro.Axis(0).Ref.Format, FormType)
                     Case OkButton.Name
-                        _chartIndex = 210
+                        _ghostAction = 210
                         AxisHelper.EditNumberFormat("", _dendro.Axis(1).Ref.Format, FormType)
 
                     ' Both buttons reset the limits of axes 0 and 1 together, using _dendroCount3
                     ' and _dendroCount5.
                     Case ButtonSlot01.Name, ButtonSlot04.Name  'reset the axis (and reference) limits
-                        _chartIndex = 218
+                        _ghostAction = 218
                         AxisHelper.EditAxisGrids(_dendro.Axis(0), _dendro.Axis(1), _dendroCount3, _dendroCount5, "", FormType, False)
                     Case ButtonSlot03.Name
-                        _chartIndex = 219
+                        _ghostAction = 219
                         ' This and ButtonSlot02 open the same dialog on _dendro.Meta; only the
-                        ' recorded _chartIndex differs.
+                        ' recorded _ghostAction differs.
                         PlotFormFactory.ShowAxisExtendDialog(_dendro.Meta, "", FormType)
                     Case ButtonSlot02.Name
-                        _chartIndex = 220
+                        _ghostAction = 220
                         PlotFormFactory.ShowAxisExtendDialog(_dendro.Meta, "", FormType)
                     Case Button2.Name
-                        _chartIndex = 321
+                        _ghostAction = 321
                         AxisHelper.EditTextFormat(Button2, _dendro.Labs.Comments(CheckedListSixth.SelectedIndex + 1), "", FormType)
                     Case ExitButton.Name
-                        _chartIndex = 557
+                        _ghostAction = 557
                         AxisHelper.ShowLineFormDialog("", _dendro.Dendro.ClusterLine.Line, _dendro.Dendro.ClusterLine.LineAddEnds, FormType)
                     Case BrowseButton.Name
-                        _chartIndex = 560
+                        _ghostAction = 560
                         ' The fill dialog is given fill groups derived from the current cluster
                         ' line style.
                         AxisHelper.ShowFillDialog("", _dendro.Dendro.ClusterFill, True, "", Enums._SourceType.Lines, AxisHelper.ConvertToFillGroups(_dendro.Dendro.ClusterLine.Line), FormType, False)
@@ -464,13 +464,13 @@ Namespace ZENDEZO
                         j = _dendro.NumOrder
                         PlotRenderer3.ShiftSelectedItems(i, j, _dendro.Order, ListSlot02, DoIt)
                     Case LevelButton.Name
-                        ' Sets only _dendroLevel. _chartIndex is left unchanged, but the chart is
+                        ' Sets only _dendroLevel. _ghostAction is left unchanged, but the chart is
                         ' still refreshed.
                         _dendroLevel = 1
                     Case Else
                         Dim clickedButton As ButtonNC = CType(d, ButtonNC)
-                        ' Unlisted buttons reset _chartIndex to 0.
-                        _chartIndex = 0
+                        ' Unlisted buttons reset _ghostAction to 0.
+                        _ghostAction = 0
                 End Select
 
                 ' The refresh is skipped only when a move was refused above.

@@ -559,10 +559,10 @@ Partial Public NotInheritable Class DendroFrm
     ''' </summary>
     Friend FileName As String
     ''' <summary>
-    ''' _chartIndex and ChartIndex are separate fields because the underscore makes the names
-    ''' differ. Writing one never updates the other.
+    ''' _ghostAction (the code of the element being edited, which GhostReset restores) and
+    ''' ChartIndex are separate fields. Writing one never updates the other.
     ''' </summary>
-    Private _chartIndex As Integer
+    Private _ghostAction As Integer
     Friend ChartIndex As Integer
     ''' <summary>
     ''' Friend fields can be written by any code in the assembly. A value read here is whatever was
@@ -597,7 +597,7 @@ Partial Public NotInheritable Class DendroFrm
     ''' throws OverflowException. Fix() or Math.Floor truncate or floor instead, where that is the
     ''' intent.
     ''' </summary>
-    Friend MinValue As Integer
+    Friend _ghostLinePart As Integer
     Friend MaxValue As Integer
     Friend MetaSettings As Reporting.LegendStructures.MetaType
     Friend SymbolGroupSettings As Reporting.LegendStructures.SymbolGroupsStructure

@@ -7,7 +7,7 @@ Partial Class ForestPlotFrm
 #Region "Button Click"
     ''' <summary>
     ''' This is the shared click handler for every option button on the form. It finds the button by
-    ''' Name, records _activeItemCode for the item being edited, opens the matching editor or
+    ''' Name, records _ghostAction for the item being edited, opens the matching editor or
     ''' changes the plot structure, and then redraws the preview.
     ''' </summary>
     Private Sub ChartOptionClick(ByVal d As System.Object, ByVal e As System.EventArgs)
@@ -31,39 +31,39 @@ Partial Class ForestPlotFrm
                     ' Codes 1xx are text lines, 1 to 42 are fonts, 2xx are ticks, formats and
                     ' scaling, 3xx are comments and 5xx are line, fill and symbol styles. The add,
                     ' remove and reorder cases leave the last code in place.
-                    _activeItemCode = 101
+                    _ghostAction = 101
                     AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47473), PlotStructure.Labs.Title1(2), FormKind)
 
                 Case (ButtonName = ButtonControl06.Name)
-                    _activeItemCode = 102
+                    _ghostAction = 102
                     AxisHelper.EditTextLine(2, 0, StringTable.ReadString(47510), PlotStructure.Labs.Title2(2), FormKind)
 
                 Case (ButtonName = ButtonControl05.Name)
-                    _activeItemCode = 103
+                    _ghostAction = 103
                     AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47547), PlotStructure.Labs.Title1(3), FormKind)
 
                 Case (ButtonName = ButtonControl03.Name)
-                    _activeItemCode = 104
+                    _ghostAction = 104
                     AxisHelper.EditTextLine(3, 0, StringTable.ReadString(47590), PlotStructure.Labs.Title2(3), FormKind)
 
                 Case (ButtonName = Button112.Name)
-                    _activeItemCode = 105
+                    _ghostAction = 105
                     AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47633), PlotStructure.Labs.Title1(0), FormKind)
 
                 Case (ButtonName = Button09.Name)
-                    _activeItemCode = 106
+                    _ghostAction = 106
                     AxisHelper.EditTextLine(0, 1, StringTable.ReadString(47672), PlotStructure.Labs.Title2(0), FormKind)
 
                 Case (ButtonName = Button073.Name)
-                    _activeItemCode = 107
+                    _ghostAction = 107
                     AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47711), PlotStructure.Labs.Title1(1), FormKind)
 
                 Case (ButtonName = Button05.Name)
-                    _activeItemCode = 108
+                    _ghostAction = 108
                     AxisHelper.EditTextLine(1, 1, StringTable.ReadString(47752), PlotStructure.Labs.Title2(1), FormKind)
 
                 Case (ButtonName = ButtonControl02.Name)
-                    _activeItemCode = 109
+                    _ghostAction = 109
                     ' The second argument swaps between 12 and 10 with orientation. Axes 0 and 1
                     ' get 12 when Orientation is 0, and axes 2 and 3 get 10, so each pair always
                     ' takes the opposite value of the other.
@@ -75,7 +75,7 @@ Partial Class ForestPlotFrm
                     AxisHelper.EditTextLine(0, x, StringTable.ReadString(86689), PlotStructure.Axis(0).Label, FormKind)
 
                 Case (ButtonName = ButtonControl12.Name)
-                    _activeItemCode = 110
+                    _ghostAction = 110
                     If PlotStructure.PlotData.Orientation = 0 Then
                         x = 12
                     Else
@@ -84,7 +84,7 @@ Partial Class ForestPlotFrm
                     AxisHelper.EditTextLine(1, x, StringTable.ReadString(86768), PlotStructure.Axis(1).Label, FormKind)
 
                 Case (ButtonName = ButtonControl01.Name)
-                    _activeItemCode = 111
+                    _ghostAction = 111
                     If PlotStructure.PlotData.Orientation = 0 Then
                         x = 10
                     Else
@@ -93,7 +93,7 @@ Partial Class ForestPlotFrm
                     AxisHelper.EditTextLine(2, x, StringTable.ReadString(86847), PlotStructure.Axis(2).Label, FormKind)
 
                 Case (ButtonName = ButtonControl10.Name)
-                    _activeItemCode = 112
+                    _ghostAction = 112
                     If PlotStructure.PlotData.Orientation = 0 Then
                         x = 10
                     Else
@@ -102,14 +102,14 @@ Partial Class ForestPlotFrm
                     AxisHelper.EditTextLine(3, x, StringTable.ReadString(86922), PlotStructure.Axis(3).Label, FormKind)
 
                 Case (ButtonName = ButtonControl07.Name)
-                    _activeItemCode = 113
+                    _ghostAction = 113
                     ' The reference labels of axes 0 and 1 always use 13. Those of axes 2 and 3
                     ' switch to 3 when Orientation is not 0.
                     x = 13
                     AxisHelper.EditTextLine(0, x, StringTable.ReadString(86997), PlotStructure.Axis(0).Ref.Label, FormKind)
 
                 Case (ButtonName = ButtonControl14.Name)
-                    _activeItemCode = 114
+                    _ghostAction = 114
                     x = 13
                     AxisHelper.EditTextLine(1, x, StringTable.ReadString(87096), PlotStructure.Axis(1).Ref.Label, FormKind)
 
@@ -119,11 +119,11 @@ Partial Class ForestPlotFrm
                     Else
                         x = 3
                     End If
-                    _activeItemCode = 115
+                    _ghostAction = 115
                     AxisHelper.EditTextLine(2, x, StringTable.ReadString(87195), PlotStructure.Axis(2).Ref.Label, FormKind)
 
                 Case (ButtonName = ButtonControl08.Name)
-                    _activeItemCode = 116
+                    _ghostAction = 116
                     If PlotStructure.PlotData.Orientation = 0 Then
                         x = 13
                     Else
@@ -132,15 +132,15 @@ Partial Class ForestPlotFrm
                     AxisHelper.EditTextLine(3, x, StringTable.ReadString(87288), PlotStructure.Axis(3).Ref.Label, FormKind)
 
                 Case (ButtonName = ButtonControl09.Name)
-                    _activeItemCode = 117
+                    _ghostAction = 117
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48201), PlotStructure.Legend.Label, FormKind)
 
                 Case (ButtonName = Button54.Name)
-                    _activeItemCode = 118
+                    _ghostAction = 118
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(48244), PlotStructure.Legend.Label2, FormKind)
 
                 Case (ButtonName = Button4.Name)
-                    _activeItemCode = 1
+                    _ghostAction = 1
                     ' The font editor receives the button and may change it. The setter stores it
                     ' back so the change stays on the form.
                     button = Button4
@@ -148,73 +148,73 @@ Partial Class ForestPlotFrm
                     Button4 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = Button6.Name)
-                    _activeItemCode = 2
+                    _ghostAction = 2
                     button = Button6
                     AxisHelper.EditTextFormat(button, PlotStructure.Labs.Title2(2), StringTable.ReadString(48354), FormKind)
                     Button6 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = Button7.Name)
-                    _activeItemCode = 3
+                    _ghostAction = 3
                     button = Button7
                     AxisHelper.EditTextFormat(button, PlotStructure.Labs.Title1(3), StringTable.ReadString(48421), FormKind)
                     Button7 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = Button5.Name)
-                    _activeItemCode = 4
+                    _ghostAction = 4
                     button = Button5
                     AxisHelper.EditTextFormat(button, PlotStructure.Labs.Title2(3), StringTable.ReadString(48494), FormKind)
                     Button5 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = Button122.Name)
-                    _activeItemCode = 5
+                    _ghostAction = 5
                     button = Button122
                     AxisHelper.EditTextFormat(button, PlotStructure.Labs.Title1(0), StringTable.ReadString(48567), FormKind)
                     Button122 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = Button102.Name)
-                    _activeItemCode = 6
+                    _ghostAction = 6
                     button = Button102
                     AxisHelper.EditTextFormat(button, PlotStructure.Labs.Title2(0), StringTable.ReadString(48636), FormKind)
                     Button102 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = Button08.Name)
-                    _activeItemCode = 7
+                    _ghostAction = 7
                     button = Button08
                     AxisHelper.EditTextFormat(button, PlotStructure.Labs.Title1(1), StringTable.ReadString(48705), FormKind)
                     Button08 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = Button06.Name)
-                    _activeItemCode = 8
+                    _ghostAction = 8
                     button = Button06
                     AxisHelper.EditTextFormat(button, PlotStructure.Labs.Title2(1), StringTable.ReadString(48776), FormKind)
                     Button06 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = Button32.Name)
-                    _activeItemCode = 9
+                    _ghostAction = 9
                     button = Button32
                     AxisHelper.EditTextFormat(button, PlotStructure.Legend.Label, StringTable.ReadString(48847), FormKind)
                     Button32 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = Button3.Name)
-                    _activeItemCode = 34
+                    _ghostAction = 34
                     button = Button3
                     AxisHelper.EditTextFormat(button, PlotStructure.Legend.Label2, StringTable.ReadString(48910), FormKind)
                     Button3 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = Button13.Name)
-                    _activeItemCode = 10
+                    _ghostAction = 10
                     button = Button13
                     AxisHelper.EditTextFormat(button, PlotStructure.Axis(0).Ref.Label, StringTable.ReadString(48973), FormKind)
                     Button13 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = ResetButton2.Name)
-                    _activeItemCode = 61
+                    _ghostAction = 61
                     button = ResetButton2
                     AxisHelper.EditTextFormat(button, PlotStructure.DataLabel, StringTable.ReadString(52164), FormKind)
                     ResetButton2 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = ApplyButton.Name)
-                    _activeItemCode = 62
+                    _ghostAction = 62
                     If PlotStructure.PlotData.Orientation = 0 Then
                         x = 12
                     Else
@@ -223,49 +223,49 @@ Partial Class ForestPlotFrm
                     AxisHelper.EditTextLine(0, x, StringTable.ReadString(52229), PlotStructure.DataLabel, FormKind)
 
                 Case (ButtonName = ButtonControl15.Name)
-                    _activeItemCode = 11
+                    _ghostAction = 11
                     button = ButtonControl15
                     AxisHelper.EditTextFormat(button, PlotStructure.Axis(1).Ref.Label, StringTable.ReadString(49048), FormKind)
                     ButtonControl15 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = ButtonControl17.Name)
-                    _activeItemCode = 12
+                    _ghostAction = 12
                     button = ButtonControl17
                     AxisHelper.EditTextFormat(button, PlotStructure.Axis(2).Ref.Label, StringTable.ReadString(49125), FormKind)
                     ButtonControl17 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = Button14.Name)
-                    _activeItemCode = 13
+                    _ghostAction = 13
                     button = Button14
                     AxisHelper.EditTextFormat(button, PlotStructure.Axis(3).Ref.Label, StringTable.ReadString(49198), FormKind)
                     Button14 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = Button8.Name)
-                    _activeItemCode = 14
+                    _ghostAction = 14
                     button = Button8
                     AxisHelper.EditTextFormat(button, PlotStructure.Axis(0).Label, StringTable.ReadString(87381), FormKind)
                     Button8 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = ButtonControl13.Name)
-                    _activeItemCode = 15
+                    _ghostAction = 15
                     button = ButtonControl13
                     AxisHelper.EditTextFormat(button, PlotStructure.Axis(1).Label, StringTable.ReadString(87488), FormKind)
                     ButtonControl13 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = Button9.Name)
-                    _activeItemCode = 16
+                    _ghostAction = 16
                     button = Button9
                     AxisHelper.EditTextFormat(button, PlotStructure.Axis(2).Label, StringTable.ReadString(87595), FormKind)
                     Button9 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = ButtonControl11.Name)
-                    _activeItemCode = 17
+                    _ghostAction = 17
                     button = ButtonControl11
                     AxisHelper.EditTextFormat(button, PlotStructure.Axis(3).Label, StringTable.ReadString(87698), FormKind)
                     ButtonControl11 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = Button043.Name)
-                    _activeItemCode = 18
+                    _ghostAction = 18
                     button = Button043
                     ' Entry 0 of GLab is the entry shared by all groups. It is edited directly,
                     ' without a list selection.
@@ -273,11 +273,11 @@ Partial Class ForestPlotFrm
                     Button043 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = Button063.Name)
-                    _activeItemCode = 19
+                    _ghostAction = 19
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49662), PlotStructure.Legend.GroupLabels(0).TxT, FormKind)
 
                 Case (ButtonName = Button052.Name)
-                    _activeItemCode = 20
+                    _ghostAction = 20
                     ' The list row is 0-based and GroupOrder is 1-based, so the row plus 1 is
                     ' looked up to get the group number. The caption shows that group number, not
                     ' the row.
@@ -285,14 +285,14 @@ Partial Class ForestPlotFrm
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) + x.ToString + StringTable.ReadString(49740), PlotStructure.Legend.GroupLabels(x).TxT, FormKind)
 
                 Case (ButtonName = ForestButton.Name)
-                    _activeItemCode = 21
+                    _ghostAction = 21
                     x = PlotStructure.Legend.GroupOrder(GetCheckedListBox18().SelectedIndex + 1)
                     button = ForestButton
                     AxisHelper.EditTextFormat(button, PlotStructure.Legend.GroupLabels(x).TxT, StringTable.ReadString(49713) + x.ToString + StringTable.ReadString(49767), FormKind)
                     ForestButton = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = LayoutFontButton.Name)
-                    _activeItemCode = 22
+                    _ghostAction = 22
                     button = LayoutFontButton
                     ' TLab(0) is the entry shared by all legend labels. _pendingText is only part
                     ' of the caption.
@@ -300,7 +300,7 @@ Partial Class ForestPlotFrm
                     LayoutFontButton = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = LabelFontButton.Name)
-                    _activeItemCode = 23
+                    _ghostAction = 23
                     ' _legendIndexMap turns the selected row plus 1 into the TLab index.
                     ' _legendNames is indexed with the same mapped value.
                     x = _legendIndexMap(GetCheckedListBox1().SelectedIndex + 1)
@@ -309,22 +309,22 @@ Partial Class ForestPlotFrm
                     LabelFontButton = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = LayoutShiftButton.Name)
-                    _activeItemCode = 24
+                    _ghostAction = 24
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) + _pendingText + StringTable.ReadString(49740), PlotStructure.Legend.TextLabels(0).TxT, FormKind)
 
                 Case (ButtonName = LabelShiftButton.Name)
-                    _activeItemCode = 25
+                    _ghostAction = 25
                     y = _legendIndexMap(GetCheckedListBox1().SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) + _pendingText + StringTable.ReadString(49839) + _legendNames(y) + StringTable.ReadString(49903), PlotStructure.Legend.TextLabels(y).TxT, FormKind)
 
                 Case (ButtonName = Button012.Name)
-                    _activeItemCode = 26
+                    _ghostAction = 26
                     button = Button012
                     AxisHelper.EditTextFormat(button, PlotStructure.Legend.ValueLabels2(0).TxT, StringTable.ReadString(49932), FormKind)
                     Button012 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = Button053.Name)
-                    _activeItemCode = 27
+                    _ghostAction = 27
                     ' _vLabOrder and _sLabOrder map list rows to VLab and SLab indexes in the same
                     ' way GroupOrder does for GLab.
                     x = _vLabOrder(GetCheckedListBox17().SelectedIndex + 1)
@@ -333,86 +333,86 @@ Partial Class ForestPlotFrm
                     Button053 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = Button07.Name)
-                    _activeItemCode = 28
+                    _ghostAction = 28
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50060), PlotStructure.Legend.ValueLabels2(0).TxT, FormKind)
 
                 Case (ButtonName = Button04.Name)
-                    _activeItemCode = 29
+                    _ghostAction = 29
                     y = _vLabOrder(GetCheckedListBox17().SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50023) + y.ToString + StringTable.ReadString(49740), PlotStructure.Legend.ValueLabels2(y).TxT, FormKind)
 
                 Case (ButtonName = Button033.Name)
-                    _activeItemCode = 30
+                    _ghostAction = 30
                     button = Button033
                     AxisHelper.EditTextFormat(button, PlotStructure.Legend.SymbolLabels(0).TxT, StringTable.ReadString(50121), FormKind)
                     Button033 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = Button072.Name)
-                    _activeItemCode = 31
+                    _ghostAction = 31
                     x = _sLabOrder(GetCheckedListBox16().SelectedIndex + 1)
                     button = Button072
                     AxisHelper.EditTextFormat(button, PlotStructure.Legend.SymbolLabels(x).TxT, StringTable.ReadString(50216) + x.ToString + StringTable.ReadString(49767), FormKind)
                     Button072 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = Button022.Name)
-                    _activeItemCode = 32
+                    _ghostAction = 32
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50257), PlotStructure.Legend.SymbolLabels(0).TxT, FormKind)
 
                 Case (ButtonName = Button062.Name)
-                    _activeItemCode = 33
+                    _ghostAction = 33
                     y = _sLabOrder(GetCheckedListBox16().SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) + y.ToString + StringTable.ReadString(49740), PlotStructure.Legend.SymbolLabels(y).TxT, FormKind)
 
                 Case (ButtonName = Button28.Name)
-                    _activeItemCode = 35
+                    _ghostAction = 35
                     x = PlotStructure.Legend.GroupOrder(GetCheckedListBox18().SelectedIndex + 1)
                     button = Button28
                     AxisHelper.EditTextFormat(button, PlotStructure.Legend.GroupLabels(x).Title, StringTable.ReadString(50322), FormKind)
                     Button28 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = Button27.Name)
-                    _activeItemCode = 36
+                    _ghostAction = 36
                     x = PlotStructure.Legend.GroupOrder(GetCheckedListBox18().SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49713) + x.ToString + StringTable.ReadString(50403), PlotStructure.Legend.GroupLabels(x).Title, FormKind)
 
                 Case (ButtonName = Button22.Name)
-                    _activeItemCode = 37
+                    _ghostAction = 37
                     y = _legendIndexMap(GetCheckedListBox1().SelectedIndex + 1)
                     button = Button22
                     AxisHelper.EditTextFormat(button, PlotStructure.Legend.TextLabels(y).Title, StringTable.ReadString(50430), FormKind)
                     Button22 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = button1.Name)
-                    _activeItemCode = 38
+                    _ghostAction = 38
                     y = _legendIndexMap(GetCheckedListBox1().SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(49824) + _pendingText + StringTable.ReadString(50523) + y.ToString + StringTable.ReadString(50403), PlotStructure.Legend.TextLabels(y).Title, FormKind)
 
                 Case (ButtonName = GetButton31().Name)
-                    _activeItemCode = 39
+                    _ghostAction = 39
                     y = _vLabOrder(GetCheckedListBox17().SelectedIndex + 1)
                     button = GetButton31()
                     AxisHelper.EditTextFormat(button, PlotStructure.Legend.ValueLabels2(y).Title, StringTable.ReadString(50526), FormKind)
                     Button31 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = Button30.Name)
-                    _activeItemCode = 40
+                    _ghostAction = 40
                     y = _vLabOrder(GetCheckedListBox17().SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50619) + y.ToString + StringTable.ReadString(50403), PlotStructure.Legend.ValueLabels2(y).Title, FormKind)
 
                 Case (ButtonName = Button36.Name)
-                    _activeItemCode = 41
+                    _ghostAction = 41
                     y = _sLabOrder(GetCheckedListBox16().SelectedIndex + 1)
                     button = GetButton31()
                     AxisHelper.EditTextFormat(button, PlotStructure.Legend.SymbolLabels(y).Title, StringTable.ReadString(50526), FormKind)
                     Button31 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = Button35.Name)
-                    _activeItemCode = 42
+                    _ghostAction = 42
                     y = _sLabOrder(GetCheckedListBox16().SelectedIndex + 1)
                     AxisHelper.EditTextLine(2, 3, StringTable.ReadString(50216) + y.ToString + StringTable.ReadString(50403), PlotStructure.Legend.SymbolLabels(y).Title, FormKind)
 
                 Case (ButtonName = Button11.Name)
-                    _activeItemCode = 201
+                    _ghostAction = 201
                     button = Button11
                     ' The last argument is 0 for axes 0 and 1 and 1 for axes 2 and 3. Minor ticks
                     ' are offered here only for axes 0 and 1.
@@ -420,65 +420,65 @@ Partial Class ForestPlotFrm
                     Button11 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = Button12.Name)
-                    _activeItemCode = 202
+                    _ghostAction = 202
                     button = Button12
                     AxisHelper.EditTickmarks(0, button, PlotStructure.Axis(0).Line, PlotStructure.Axis(0).TickMinor, StringTable.ReadString(87872), 0, FormKind)
                     Button12 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = Button03.Name)
-                    _activeItemCode = 203
+                    _ghostAction = 203
                     button = Button03
                     AxisHelper.EditTickmarks(0, button, PlotStructure.Axis(1).Line, PlotStructure.Axis(1).TickMajor, StringTable.ReadString(87943), 0, FormKind)
                     Button03 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = Button023.Name)
-                    _activeItemCode = 204
+                    _ghostAction = 204
                     button = Button023
                     AxisHelper.EditTickmarks(0, button, PlotStructure.Axis(1).Line, PlotStructure.Axis(1).TickMinor, StringTable.ReadString(88014), 0, FormKind)
                     Button023 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = button10.Name)
-                    _activeItemCode = 205
+                    _ghostAction = 205
                     button = button10
                     AxisHelper.EditTickmarks(0, button, PlotStructure.Axis(2).Line, PlotStructure.Axis(2).TickMajor, StringTable.ReadString(88085), 1, FormKind)
                     button10 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = Button042.Name)
-                    _activeItemCode = 207
+                    _ghostAction = 207
                     button = Button042
                     AxisHelper.EditTickmarks(0, button, PlotStructure.Axis(3).Line, PlotStructure.Axis(3).TickMajor, StringTable.ReadString(88140), 1, FormKind)
                     Button042 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = GetCopyButton().Name)
-                    _activeItemCode = 209
+                    _ghostAction = 209
                     AxisHelper.EditNumberFormat(StringTable.ReadString(88195), PlotStructure.Axis(0).Ref.Format, FormKind)
 
                 Case (ButtonName = GetHelpButton().Name)
-                    _activeItemCode = 210
+                    _ghostAction = 210
                     AxisHelper.EditNumberFormat(StringTable.ReadString(88240), PlotStructure.Axis(1).Ref.Format, FormKind)
 
                 Case (ButtonName = SaveButton.Name)
-                    _activeItemCode = 211
+                    _ghostAction = 211
                     AxisHelper.EditNumberFormat(StringTable.ReadString(88285), PlotStructure.DataLabelFormat, FormKind)
 
                 ' Both buttons open the same scaling editor, which covers axes 0 and 1 together.
                 Case (ButtonName = GetButtonSlot1().Name OrElse ButtonName = ButtonSlot4.Name)
-                    _activeItemCode = 218
+                    _ghostAction = 218
                     AxisHelper.EditAxisGrids(PlotStructure.Axis(0), PlotStructure.Axis(1), _majorTicksOn01, _dataOffset, StringTable.ReadString(88320), FormKind, False)
 
                 ' This and the next case open the same dialog with the same arguments. Only
-                ' _activeItemCode differs.
+                ' _ghostAction differs.
                 Case (ButtonName = ButtonSlot3.Name)
-                    _activeItemCode = 219
+                    _ghostAction = 219
                     PlotFormFactory.ShowAxisExtendDialog(PlotStructure.Meta, StringTable.ReadString(51528), FormKind)
 
                 Case (ButtonName = ButtonSlot2.Name)
-                    _activeItemCode = 220
+                    _ghostAction = 220
                     PlotFormFactory.ShowAxisExtendDialog(PlotStructure.Meta, StringTable.ReadString(51528), FormKind)
 
                     'Comments
                 Case (ButtonName = Button02.Name)
-                    _activeItemCode = 321
+                    _ghostAction = 321
                     button = Button02
                     ' The comment list row plus 1 gives the comment index, the same mapping used
                     ' by the remove case.
@@ -486,28 +486,28 @@ Partial Class ForestPlotFrm
                     Button02 = CType(button, RenlevoControls.ButtonNC)
 
                 Case (ButtonName = CloseButton.Name)
-                    _activeItemCode = 561
+                    _ghostAction = 561
                     AxisHelper.ShowLineFormDialog(StringTable.ReadString(88397), PlotStructure.BarS.ConnectBetweenMeans.Line, PlotStructure.BarS.ConnectBetweenMeans.LineAddEnds, True, StringTable.ReadString(78172), Enums._SourceType.Fills, PlotStructure.BarS.FillGroups, FormKind, False, 0)
 
                 Case (ButtonName = RunButton.Name)
-                    _activeItemCode = 562
+                    _ghostAction = 562
                     AxisHelper.ShowLineFormDialog(StringTable.ReadString(88460), PlotStructure.BarS.ConnectWithinMeans.Line, PlotStructure.BarS.ConnectWithinMeans.LineAddEnds, False, StringTable.ReadString(78172), Enums._SourceType.Fills, PlotStructure.BarS.FillGroups, FormKind, False, 0)
 
                 Case (ButtonName = RefreshButton.Name)
-                    _activeItemCode = 557
+                    _ghostAction = 557
                     ' The border editor uses the short overload, with no fill groups.
                     AxisHelper.ShowLineFormDialog(StringTable.ReadString(78149), PlotStructure.BarS.Border.Line, PlotStructure.BarS.Border.LineAddEnds, FormKind)
 
                 Case (ButtonName = ExportButton.Name)
-                    _activeItemCode = 558
+                    _ghostAction = 558
                     AxisHelper.ShowLineFormDialog(StringTable.ReadString(88521), PlotStructure.BarS.Line.Line, PlotStructure.BarS.Line.LineAddEnds, True, StringTable.ReadString(88554), Enums._SourceType.Fills, PlotStructure.BarS.FillGroups, FormKind, False, 0)
 
                 Case (ButtonName = CancelButton.Name)
-                    _activeItemCode = 559
+                    _ghostAction = 559
                     AxisHelper.ShowSymbolFormatDialog(StringTable.ReadString(181957), PlotStructure.BarS.SymGroups, FormKind)
 
                 Case (ButtonName = ExitButton.Name)
-                    _activeItemCode = 560
+                    _ghostAction = 560
                     AxisHelper.ShowFillDialog3(StringTable.ReadString(78172), PlotStructure.BarS.FillGroups, FormKind)
 
                 Case (ButtonName = ForestButtonTwo.Name)

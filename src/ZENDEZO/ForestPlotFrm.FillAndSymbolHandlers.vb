@@ -20,34 +20,34 @@ Partial Public NotInheritable Class ForestPlotFrm
         S = SB.Name
 
         If S = GetSplitButton01().Name Then
-            _activeItemCode = 301
+            _ghostAction = 301
             ' Each branch fetches the button, passes it to the dialog with the setting it edits,
             ' then hands it to its setter, in that order.
             ThisButton = GetSplitButton01()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55254), ThisButton, PlotStructure.Axis(0).Line, PlotStructure.Axis(0).LineAddEnds, FormKind)
             SplitButton01 = DirectCast(ThisButton, RenlevoControls.SplitButton)
         ElseIf S = GetSplitButton10().Name Then
-            _activeItemCode = 302
+            _ghostAction = 302
             ThisButton = GetSplitButton10()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55297), ThisButton, PlotStructure.Axis(1).Line, PlotStructure.Axis(1).LineAddEnds, FormKind)
             SplitButton10 = DirectCast(ThisButton, RenlevoControls.SplitButton)
         ElseIf S = GetSplitButton11().Name Then
-            _activeItemCode = 303
+            _ghostAction = 303
             ThisButton = GetSplitButton11()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55342), ThisButton, PlotStructure.Axis(2).Line, PlotStructure.Axis(2).LineAddEnds, FormKind)
             SplitButton11 = DirectCast(ThisButton, RenlevoControls.SplitButton)
         ElseIf S = GetSplitButton02().Name Then
-            _activeItemCode = 304
+            _ghostAction = 304
             ThisButton = GetSplitButton02()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55383), ThisButton, PlotStructure.Axis(3).Line, PlotStructure.Axis(3).LineAddEnds, FormKind)
             SplitButton02 = DirectCast(ThisButton, RenlevoControls.SplitButton)
         ElseIf S = GetExportSplitButton().Name Then ' Means connect line
-            _activeItemCode = 573
+            _ghostAction = 573
             ThisButton = GetExportSplitButton()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88694), ThisButton, PlotStructure.BarS.ConnectBetweenMeans.Line, PlotStructure.BarS.ConnectBetweenMeans.LineAddEnds, FormKind)
             ExportSplitButton = DirectCast(ThisButton, RenlevoControls.SplitButton)
         ElseIf S = GetSplitButton06().Name Then
-            _activeItemCode = 305
+            _ghostAction = 305
             ThisButton = GetSplitButton06()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88771), ThisButton, PlotStructure.Axis(0).GridMajor.Line, PlotStructure.Axis(0).GridMajor.LineAddEnds, FormKind)
             SplitButton06 = DirectCast(ThisButton, RenlevoControls.SplitButton)
@@ -56,7 +56,7 @@ Partial Public NotInheritable Class ForestPlotFrm
             ' copied, not LineAddEnds.
             PlotStructure.Axis(1).GridMajor.Line = PlotStructure.Axis(0).GridMajor.Line.Clone 'pair
         ElseIf S = GetSplitButton05().Name Then
-            _activeItemCode = 306
+            _ghostAction = 306
             ThisButton = GetSplitButton05()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88852), ThisButton, PlotStructure.Axis(0).GridMinor.Line, PlotStructure.Axis(0).GridMinor.LineAddEnds, FormKind)
             SplitButton05 = DirectCast(ThisButton, RenlevoControls.SplitButton)
@@ -64,7 +64,7 @@ Partial Public NotInheritable Class ForestPlotFrm
             ' not paired.
             PlotStructure.Axis(1).GridMinor.Line = PlotStructure.Axis(0).GridMinor.Line.Clone 'pair
         ElseIf S = GetSplitButton09().Name Then
-            _activeItemCode = 307
+            _ghostAction = 307
             ThisButton = GetSplitButton09()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88933), ThisButton, PlotStructure.Axis(3).GridMajor.Line, PlotStructure.Axis(3).GridMajor.LineAddEnds, FormKind)
             SplitButton09 = DirectCast(ThisButton, RenlevoControls.SplitButton)
@@ -72,49 +72,49 @@ Partial Public NotInheritable Class ForestPlotFrm
             ' clone.
             PlotStructure.Axis(2).GridMajor.Line = PlotStructure.Axis(3).GridMajor.Line.Clone 'pair
         ElseIf S = GetSplitButton12().Name Then
-            _activeItemCode = 308
+            _ghostAction = 308
             ThisButton = GetSplitButton12()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88990), ThisButton, PlotStructure.Axis(3).GridMinor.Line, PlotStructure.Axis(3).GridMinor.LineAddEnds, FormKind)
             SplitButton12 = DirectCast(ThisButton, RenlevoControls.SplitButton)
             ' Axis 2 receives a clone of axis 3's minor grid line after the edit.
             PlotStructure.Axis(2).GridMinor.Line = PlotStructure.Axis(3).GridMinor.Line.Clone 'pair
         ElseIf S = GetPrintSplitButton().Name Then
-            _activeItemCode = 333
+            _ghostAction = 333
             ThisButton = GetPrintSplitButton()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(182241), ThisButton, PlotStructure.BarExtendLine.Line, PlotStructure.BarExtendLine.LineAddEnds, FormKind)
             PrintSplitButton = DirectCast(ThisButton, RenlevoControls.SplitButton)
         ElseIf S = GetSplitButton04().Name Then ' Line
-            _activeItemCode = 309
+            _ghostAction = 309
             ThisButton = GetSplitButton04()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89132), ThisButton, PlotStructure.GridLine1(1).Line, PlotStructure.GridLine1(1).LineAddEnds, FormKind)
             SplitButton04 = DirectCast(ThisButton, RenlevoControls.SplitButton)
 
         ElseIf S = GetSplitButton03().Name Then ' Line
-            _activeItemCode = 310
+            _ghostAction = 310
             ThisButton = GetSplitButton03()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89211), ThisButton, PlotStructure.GridLine2(1).Line, PlotStructure.GridLine2(1).LineAddEnds, FormKind)
             SplitButton03 = DirectCast(ThisButton, RenlevoControls.SplitButton)
 
         ElseIf S = GetSplitButton08().Name Then ' Line a
-            _activeItemCode = 311
+            _ghostAction = 311
             ThisButton = GetSplitButton08()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89132), ThisButton, PlotStructure.GridLine1(0).Line, PlotStructure.GridLine1(0).LineAddEnds, FormKind)
             SplitButton08 = DirectCast(ThisButton, RenlevoControls.SplitButton)
 
         ElseIf S = GetSplitButton07().Name Then
-            _activeItemCode = 312
+            _ghostAction = 312
             ThisButton = GetSplitButton07()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89290), ThisButton, PlotStructure.GridLine2(0).Line, PlotStructure.GridLine2(0).LineAddEnds, FormKind)
             SplitButton07 = DirectCast(ThisButton, RenlevoControls.SplitButton)
 
         ElseIf S = SplitButton01().Name Then
-            _activeItemCode = 329
+            _ghostAction = 329
             ThisButton = SplitButton01()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55907), ThisButton, PlotStructure.PlotData.BackgroundFrame, PlotStructure.PlotData.BackgroundFrameAddEnds, FormKind)
             SplitButton01 = DirectCast(ThisButton, RenlevoControls.SplitButton)
 
         ElseIf S = GetSplitButtonA().Name Then
-            _activeItemCode = 319
+            _ghostAction = 319
             ThisButton = GetSplitButtonA()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55964), ThisButton, PlotStructure.Legend.Frame, PlotStructure.Legend.FrameAddEnds, FormKind)
             SplitButtonA = DirectCast(ThisButton, RenlevoControls.SplitButton)
@@ -123,13 +123,13 @@ Partial Public NotInheritable Class ForestPlotFrm
             ' Series lines are numbered from 1. For example, the third list entry (index 2) edits
             ' Line(3), and 3 is placed in the dialog title.
             I = GetCheckedListBox20().SelectedIndex + 1
-            _activeItemCode = 320
+            _ghostAction = 320
             ThisButton = GetForestSplitButton()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(56013) & I.ToString & StringTable.ReadString(55239), ThisButton, PlotStructure.Line(I).Line, PlotStructure.Line(I).LineAddEnds, FormKind)
             ForestSplitButton = DirectCast(ThisButton, RenlevoControls.SplitButton)
 
         ElseIf S = GetPrintPreviewSplitButton().Name Then
-            _activeItemCode = 322
+            _ghostAction = 322
             ThisButton = GetPrintPreviewSplitButton()
             AxisHelper.ShowLineStyleDialog(StringTable.ReadString(182296), ThisButton, PlotStructure.AverageLine, PlotStructure.AverageLineAddEnds, FormKind)
             PrintPreviewSplitButton = DirectCast(ThisButton, RenlevoControls.SplitButton)
@@ -201,17 +201,17 @@ Partial Public NotInheritable Class ForestPlotFrm
         S = B.Name
 
         If S = GetSplitButton2().Name Then
-            _activeItemCode = 44
+            _ghostAction = 44
             ThisButton = GetSplitButton2()
             PlotRenderer3.EditFill(ThisButton, PlotStructure.PlotData.BackgroundFill, FormKind)
             SplitButton2 = DirectCast(ThisButton, RenlevoControls.SplitButton)
         ElseIf S = GetSplitButton1().Name Then
-            _activeItemCode = 45
+            _ghostAction = 45
             ThisButton = GetSplitButton1()
             PlotRenderer3.EditFill(ThisButton, PlotStructure.PlotData.InteriorFill, FormKind)
             SplitButton1 = DirectCast(ThisButton, RenlevoControls.SplitButton)
         ElseIf S = GetSplitButtonB().Name Then
-            _activeItemCode = 43
+            _ghostAction = 43
             ThisButton = GetSplitButtonB()
             PlotRenderer3.EditFill(ThisButton, PlotStructure.Legend.Fill, FormKind)
             SplitButtonB = DirectCast(ThisButton, RenlevoControls.SplitButton)
@@ -264,13 +264,13 @@ Partial Public NotInheritable Class ForestPlotFrm
 
         If B.Name = GetSplitButton012().Name Then
             P = GetCheckedListBox21().SelectedIndex + 1
-            _activeItemCode = 46
+            _ghostAction = 46
             ' Records the group so later actions know which row was edited last.
             _startRow = P
             PlotRenderer3.EditSymbol(PlotStructure.ExtraSymbols.Group(P), StringTable.ReadString(56079) & P.ToString, FormKind)
             PlotFormFactory.DrawSymbolImage(3, PlotStructure.ExtraSymbols.Group(P), GetSplitButton012().Image)
         ElseIf B.Name = GetSaveSplitButton().Name Then
-            _activeItemCode = 323
+            _ghostAction = 323
             PlotRenderer3.EditSymbol(PlotStructure.AverageSymbol, StringTable.ReadString(182335), FormKind)
             PlotFormFactory.DrawSymbolImage(3, PlotStructure.AverageSymbol, GetSaveSplitButton().Image)
         Else
@@ -285,7 +285,7 @@ Partial Public NotInheritable Class ForestPlotFrm
                 Title = StringTable.ReadString(89408) & J.ToString
             End If
 
-            _activeItemCode = 47
+            _ghostAction = 47
             ' The current row follows the number taken from the button name.
             _startRow = J
         End If

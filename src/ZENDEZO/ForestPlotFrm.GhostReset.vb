@@ -7,7 +7,7 @@ Namespace ZENDEZO
 
         ''' <summary>
         ''' Writes the settings being edited back into the one plot element selected by
-        ''' _activeItemCode, then redraws. Each target receives the result of Clone rather than the
+        ''' _ghostAction, then redraws. Each target receives the result of Clone rather than the
         ''' editing buffer itself. A code with no matching case changes nothing, but the plot is
         ''' still redrawn.
         ''' </summary>
@@ -20,7 +20,7 @@ Namespace ZENDEZO
             ' The codes fall into bands by which buffer is copied. Below 200 and 321 copy
             ' _textLineSettings (43 to 46 copy fill or symbol buffers), 201 to 220 copy ticks,
             ' formats, axes or meta, and the 300 and 500 ranges copy line, fill or symbol buffers.
-            Select Case _activeItemCode
+            Select Case _ghostAction
 
                 Case 1
                     PlotStructure.Labs.Title1(2) = _textLineSettings.Clone
@@ -233,32 +233,32 @@ Namespace ZENDEZO
                 Case 219, 220
                     PlotStructure.Meta = _metaType.Clone
 
-                ' For line elements, _pageIndex chooses the part written. Page 0 copies the line
-                ' settings and page 1 copies the line ends. Any other page leaves the element
+                ' For line elements, _ghostLinePart chooses the part written. Part 0 copies the line
+                ' settings and part 1 copies the line ends. Any other part leaves the element
                 ' unchanged.
                 Case 301
-                    Select Case _pageIndex
+                    Select Case _ghostLinePart
                         Case 0
                             PlotStructure.Axis(0).Line = _lineGroupSettings.Clone
                         Case 1
                             PlotStructure.Axis(0).LineAddEnds = _lineEnds.Clone
                     End Select
                 Case 302
-                    Select Case _pageIndex
+                    Select Case _ghostLinePart
                         Case 0
                             PlotStructure.Axis(1).Line = _lineGroupSettings.Clone
                         Case 1
                             PlotStructure.Axis(1).LineAddEnds = _lineEnds.Clone
                     End Select
                 Case 303
-                    Select Case _pageIndex
+                    Select Case _ghostLinePart
                         Case 0
                             PlotStructure.Axis(2).Line = _lineGroupSettings.Clone
                         Case 1
                             PlotStructure.Axis(2).LineAddEnds = _lineEnds.Clone
                     End Select
                 Case 304
-                    Select Case _pageIndex
+                    Select Case _ghostLinePart
                         Case 0
                             PlotStructure.Axis(3).Line = _lineGroupSettings.Clone
                         Case 1
@@ -267,7 +267,7 @@ Namespace ZENDEZO
                 ' The grid codes copy one edit to a pair of axes. Code 305 sets the major grid of
                 ' axes 0 and 1, and 306 sets their minor grid.
                 Case 305
-                    Select Case _pageIndex
+                    Select Case _ghostLinePart
                         Case 0
                             PlotStructure.Axis(0).GridMajor.Line = _lineGroupSettings.Clone
                             PlotStructure.Axis(1).GridMajor.Line = _lineGroupSettings.Clone
@@ -277,7 +277,7 @@ Namespace ZENDEZO
                             PlotStructure.Axis(1).GridMajor.LineAddEnds = _lineEnds.Clone
                     End Select
                 Case 306
-                    Select Case _pageIndex
+                    Select Case _ghostLinePart
                         Case 0
                             PlotStructure.Axis(0).GridMinor.Line = _lineGroupSettings.Clone
                             PlotStructure.Axis(1).GridMinor.Line = _lineGroupSettings.Clone
@@ -288,7 +288,7 @@ Namespace ZENDEZO
                 ' Codes 307 and 308 do the same for axes 3 and 2. Clone is called once per axis,
                 ' not once for the pair.
                 Case 307
-                    Select Case _pageIndex
+                    Select Case _ghostLinePart
                         Case 0
                             PlotStructure.Axis(3).GridMajor.Line = _lineGroupSettings.Clone
                             PlotStructure.Axis(2).GridMajor.Line = _lineGroupSettings.Clone
@@ -297,7 +297,7 @@ Namespace ZENDEZO
                             PlotStructure.Axis(2).GridMajor.LineAddEnds = _lineEnds.Clone
                     End Select
                 Case 308
-                    Select Case _pageIndex
+                    Select Case _ghostLinePart
                         Case 0
                             PlotStructure.Axis(3).GridMinor.Line = _lineGroupSettings.Clone
                             PlotStructure.Axis(2).GridMinor.Line = _lineGroupSettings.Clone
@@ -308,28 +308,28 @@ Namespace ZENDEZO
                 ' Codes 309 to 312 address fixed slots: 311 and 312 write slot 0, and 309 and 310
                 ' write slot 1.
                 Case 309
-                    Select Case _pageIndex
+                    Select Case _ghostLinePart
                         Case 0
                             PlotStructure.GridLine1(1).Line = _lineGroupSettings.Clone
                         Case 1
                             PlotStructure.GridLine1(1).LineAddEnds = _lineEnds.Clone
                     End Select
                 Case 310
-                    Select Case _pageIndex
+                    Select Case _ghostLinePart
                         Case 0
                             PlotStructure.GridLine2(1).Line = _lineGroupSettings.Clone
                         Case 1
                             PlotStructure.GridLine2(1).LineAddEnds = _lineEnds.Clone
                     End Select
                 Case 311
-                    Select Case _pageIndex
+                    Select Case _ghostLinePart
                         Case 0
                             PlotStructure.GridLine1(0).Line = _lineGroupSettings.Clone
                         Case 1
                             PlotStructure.GridLine1(0).LineAddEnds = _lineEnds.Clone
                     End Select
                 Case 312
-                    Select Case _pageIndex
+                    Select Case _ghostLinePart
                         Case 0
                             PlotStructure.GridLine2(0).Line = _lineGroupSettings.Clone
                         Case 1
@@ -347,7 +347,7 @@ Namespace ZENDEZO
                 Case 329
                     PlotStructure.PlotData.BackgroundFrame = _lineGroupSettings.Clone
                 Case 333
-                    Select Case _pageIndex
+                    Select Case _ghostLinePart
                         Case 0
                             PlotStructure.BarExtendLine.Line = _lineGroupSettings.Clone
                         Case 1
@@ -355,21 +355,21 @@ Namespace ZENDEZO
                     End Select
                 ' Codes 573 and 561 write the same ConnectBetweenMeans targets.
                 Case 573
-                    Select Case _pageIndex
+                    Select Case _ghostLinePart
                         Case 0
                             PlotStructure.BarS.ConnectBetweenMeans.Line = _lineGroupSettings.Clone
                         Case 1
                             PlotStructure.BarS.ConnectBetweenMeans.LineAddEnds = _lineEnds.Clone
                     End Select
                 Case 557
-                    Select Case _pageIndex
+                    Select Case _ghostLinePart
                         Case 0
                             PlotStructure.BarS.Border.Line = _lineGroupSettings.Clone
                         Case 1
                             PlotStructure.BarS.Border.LineAddEnds = _lineEnds.Clone
                     End Select
                 Case 558
-                    Select Case _pageIndex
+                    Select Case _ghostLinePart
                         Case 0
                             PlotStructure.BarS.Line.Line = _lineGroupSettings.Clone
                         Case 1
@@ -380,14 +380,14 @@ Namespace ZENDEZO
                 Case 560
                     PlotStructure.BarS.FillGroups = _fillGroupSettings.Clone
                 Case 561
-                    Select Case _pageIndex
+                    Select Case _ghostLinePart
                         Case 0
                             PlotStructure.BarS.ConnectBetweenMeans.Line = _lineGroupSettings.Clone
                         Case 1
                             PlotStructure.BarS.ConnectBetweenMeans.LineAddEnds = _lineEnds.Clone
                     End Select
                 Case 562
-                    Select Case _pageIndex
+                    Select Case _ghostLinePart
                         Case 0
                             PlotStructure.BarS.ConnectWithinMeans.Line = _lineGroupSettings.Clone
                         Case 1
@@ -396,7 +396,7 @@ Namespace ZENDEZO
                 ' Page 0 and page 1 write two separate fields, AverageLine and AverageLineAddEnds,
                 ' rather than parts of one object.
                 Case 322
-                    Select Case _pageIndex
+                    Select Case _ghostLinePart
                         Case 0
                             PlotStructure.AverageLine = _lineGroupSettings.Clone
                         Case 1

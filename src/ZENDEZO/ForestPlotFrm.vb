@@ -206,7 +206,7 @@ Partial Public NotInheritable Class ForestPlotFrm
     ''' NullReferenceException, whereas the VB Len function returns 0.
     ''' </summary>
     Friend _fileName As String
-    Private _activeItemCode As Integer
+    Private _ghostAction As Integer
     Friend _plotIndex As Integer
     Friend _axisParmsX As Reporting.LegendStructures.AxisParmsType
     Friend _axisParmsY As Reporting.LegendStructures.AxisParmsType
@@ -233,7 +233,7 @@ Partial Public NotInheritable Class ForestPlotFrm
     ''' 120 * 0.0 = 0), and dividing by it gives Infinity rather than throwing an exception.
     ''' </summary>
     Friend _scaleFactor As Double
-    Friend _pageIndex As Integer
+    Friend _ghostLinePart As Integer
     Friend _pageCount As Integer
     Friend _metaType As Reporting.LegendStructures.MetaType
     Friend _symbolGroupSettings As Reporting.LegendStructures.SymbolGroupsStructure

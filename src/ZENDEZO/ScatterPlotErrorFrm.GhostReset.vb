@@ -6,7 +6,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 	Inherits System.Windows.Forms.Form
 	''' <summary>
 	''' Writes the saved formatting held in this form back into the part of _scatterPlot chosen by
-	''' _errorCode, then starts a redraw. Every assignment takes a Clone() of the form's field,
+	''' _ghostAction, then starts a redraw. Every assignment takes a Clone() of the form's field,
 	''' never the field itself.
 	''' </summary>
 	Public Sub GhostReset()
@@ -16,7 +16,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 		' regression line. 201–233 cover ticks, bars, whole axes and number formats. 300–329 cover
 		' lines and borders. 461–462 cover data labels, and 600–636 cover fitted-line and band
 		' styles. A code with no case changes nothing, but the redraw at the end still runs.
-		Select Case _errorCode
+		Select Case _ghostAction
 			Case 1
 				_scatterPlot.Labs.Title1(2) = _textLineSettings.Clone()
 			Case 2
@@ -103,11 +103,11 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 			Case 48
 				_scatterPlot.Symbols.Group(SelectedSymbolIndex) = _symbolSettings.Clone()
 			Case 49
-				' _gridSize chooses which of two line settings is restored. 0 writes Line from
+				' _ghostLinePart chooses which of two line settings is restored. 0 writes Line from
 				' _lineGroups and 1 writes LineAddEnds from _lineAddEnds. Any other value writes
-				' nothing for this code. The same rule holds for every nested Select on _gridSize
+				' nothing for this code. The same rule holds for every nested Select on _ghostLinePart
 				' below.
-				Select Case _gridSize
+				Select Case _ghostLinePart
 					Case 0
 						_scatterPlot.RegLine.Line = _lineGroups.Clone()
 					Case 1
@@ -208,35 +208,35 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 			Case 233
 				_scatterPlot.Axis(3).Ref.Format = _numberFormat.Clone()
 			Case 300
-				Select Case _gridSize
+				Select Case _ghostLinePart
 					Case 0
 						_scatterPlot.Line45.Line = _lineGroups.Clone()
 					Case 1
 						_scatterPlot.Line45.LineAddEnds = _lineAddEnds.Clone()
 				End Select
 			Case 301
-				Select Case _gridSize
+				Select Case _ghostLinePart
 					Case 0
 						_scatterPlot.Axis(0).Line = _lineGroups.Clone()
 					Case 1
 						_scatterPlot.Axis(0).LineAddEnds = _lineAddEnds.Clone()
 				End Select
 			Case 302
-				Select Case _gridSize
+				Select Case _ghostLinePart
 					Case 0
 						_scatterPlot.Axis(1).Line = _lineGroups.Clone()
 					Case 1
 						_scatterPlot.Axis(1).LineAddEnds = _lineAddEnds.Clone()
 				End Select
 			Case 303
-				Select Case _gridSize
+				Select Case _ghostLinePart
 					Case 0
 						_scatterPlot.Axis(2).Line = _lineGroups.Clone()
 					Case 1
 						_scatterPlot.Axis(2).LineAddEnds = _lineAddEnds.Clone()
 				End Select
 			Case 304
-				Select Case _gridSize
+				Select Case _ghostLinePart
 					Case 0
 						_scatterPlot.Axis(3).Line = _lineGroups.Clone()
 					Case 1
@@ -246,7 +246,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 			' apply it to axes 0 and 1, and 307 and 308 to axes 3 and 2. Each axis gets its own
 			' Clone() call.
 			Case 305
-				Select Case _gridSize
+				Select Case _ghostLinePart
 					Case 0
 						_scatterPlot.Axis(0).GridMajor.Line = _lineGroups.Clone()
 						_scatterPlot.Axis(1).GridMajor.Line = _lineGroups.Clone()
@@ -255,7 +255,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 						_scatterPlot.Axis(1).GridMajor.LineAddEnds = _lineAddEnds.Clone()
 				End Select
 			Case 306
-				Select Case _gridSize
+				Select Case _ghostLinePart
 					Case 0
 						_scatterPlot.Axis(0).GridMinor.Line = _lineGroups.Clone()
 						_scatterPlot.Axis(1).GridMinor.Line = _lineGroups.Clone()
@@ -264,7 +264,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 						_scatterPlot.Axis(1).GridMinor.LineAddEnds = _lineAddEnds.Clone()
 				End Select
 			Case 307
-				Select Case _gridSize
+				Select Case _ghostLinePart
 					Case 0
 						_scatterPlot.Axis(3).GridMajor.Line = _lineGroups.Clone()
 						_scatterPlot.Axis(2).GridMajor.Line = _lineGroups.Clone()
@@ -273,7 +273,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 						_scatterPlot.Axis(2).GridMajor.LineAddEnds = _lineAddEnds.Clone()
 				End Select
 			Case 308
-				Select Case _gridSize
+				Select Case _ghostLinePart
 					Case 0
 						_scatterPlot.Axis(3).GridMinor.Line = _lineGroups.Clone()
 						_scatterPlot.Axis(2).GridMinor.Line = _lineGroups.Clone()
@@ -282,28 +282,28 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 						_scatterPlot.Axis(2).GridMinor.LineAddEnds = _lineAddEnds.Clone()
 				End Select
 			Case 309
-				Select Case _gridSize
+				Select Case _ghostLinePart
 					Case 0
 						_scatterPlot.GridLine1(1).Line = _lineGroups.Clone()
 					Case 1
 						_scatterPlot.GridLine1(1).LineAddEnds = _lineAddEnds.Clone()
 				End Select
 			Case 310
-				Select Case _gridSize
+				Select Case _ghostLinePart
 					Case 0
 						_scatterPlot.GridLine2(1).Line = _lineGroups.Clone()
 					Case 1
 						_scatterPlot.GridLine2(1).LineAddEnds = _lineAddEnds.Clone()
 				End Select
 			Case 311
-				Select Case _gridSize
+				Select Case _ghostLinePart
 					Case 0
 						_scatterPlot.GridLine1(0).Line = _lineGroups.Clone()
 					Case 1
 						_scatterPlot.GridLine1(0).LineAddEnds = _lineAddEnds.Clone()
 				End Select
 			Case 312
-				Select Case _gridSize
+				Select Case _ghostLinePart
 					Case 0
 						_scatterPlot.GridLine2(0).Line = _lineGroups.Clone()
 					Case 1
@@ -318,14 +318,14 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 			Case 316
 				_scatterPlot.BorderDotHort = _dotPlotBorder.Clone()
 			Case 317
-				Select Case _gridSize
+				Select Case _ghostLinePart
 					Case 0
 						_scatterPlot.DataLine(0).Line = _lineGroups.Clone()
 					Case 1
 						_scatterPlot.DataLine(0).LineAddEnds = _lineAddEnds.Clone()
 				End Select
 			Case 318
-				Select Case _gridSize
+				Select Case _ghostLinePart
 					Case 0
 						_scatterPlot.DataLine(1).Line = _lineGroups.Clone()
 					Case 1
@@ -338,14 +338,14 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 			Case 321
 				_scatterPlot.Labs.Comments(CheckedList7.SelectedIndex + 1) = _textLineSettings.Clone()
 			Case 322
-				Select Case _gridSize
+				Select Case _ghostLinePart
 					Case 0
 						_scatterPlot.DataLine(2).Line = _lineGroups.Clone()
 					Case 1
 						_scatterPlot.DataLine(2).LineAddEnds = _lineAddEnds.Clone()
 				End Select
 			Case 323
-				Select Case _gridSize
+				Select Case _ghostLinePart
 					Case 0
 						_scatterPlot.DataLine(3).Line = _lineGroups.Clone()
 					Case 1
@@ -374,7 +374,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 			Case 601
 				_scatterPlot.RegLine.Line = _lineGroups.Clone()
 			Case 602
-				Select Case _gridSize
+				Select Case _ghostLinePart
 					Case 0
 						_scatterPlot.ResidLine.Line = _lineGroups.Clone()
 					Case 1
@@ -395,14 +395,14 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 			Case 609
 				_scatterPlot.ConnLine.Line = _lineGroups.Clone()
 			Case 610
-				Select Case _gridSize
+				Select Case _ghostLinePart
 					Case 0
 						_scatterPlot.MeanLineVert.Line = _lineGroups.Clone()
 					Case 1
 						_scatterPlot.MeanLineVert.LineAddEnds = _lineAddEnds.Clone()
 				End Select
 			Case 611
-				Select Case _gridSize
+				Select Case _ghostLinePart
 					Case 0
 						_scatterPlot.MeanLineHort.Line = _lineGroups.Clone()
 					Case 1

@@ -72,7 +72,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 
     ''' <summary>
     ''' Opens the style dialog for the line behind the sender, then redraws. Each branch sets
-    ''' _errorCode before showing the dialog, so the code is already in place while the dialog runs.
+    ''' _ghostAction before showing the dialog, so the code is already in place while the dialog runs.
     ''' </summary>
     Private Sub EditSelectedLine(ByVal s As Object, ByVal e As System.EventArgs)
         Dim CM As RenlevoControls.SplitButton = CType(s, RenlevoControls.SplitButton)
@@ -82,66 +82,66 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
 
         Select Case Name
             Case Split1.Name
-                _errorCode = 300
+                _ghostAction = 300
                 Reporting.AxisHelper.ShowLineStyleDialog(Check1.Text & Reporting.StringTable.ReadString(55239), Split1, _scatterPlot.Line45.Line, _scatterPlot.Line45.LineAddEnds, _decimalPlaces)
             Case SplitButton12.Name
-                _errorCode = 301
+                _ghostAction = 301
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(55254), SplitButton12, _scatterPlot.Axis(0).Line, _scatterPlot.Axis(0).LineAddEnds, _decimalPlaces)
             Case SplitButton22.Name
-                _errorCode = 302
+                _ghostAction = 302
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(55297), SplitButton22, _scatterPlot.Axis(1).Line, _scatterPlot.Axis(1).LineAddEnds, _decimalPlaces)
             Case SplitButton3.Name
-                _errorCode = 303
+                _ghostAction = 303
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(55342), SplitButton3, _scatterPlot.Axis(2).Line, _scatterPlot.Axis(2).LineAddEnds, _decimalPlaces)
             Case SplitButton2.Name
-                _errorCode = 304
+                _ghostAction = 304
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(55383), SplitButton2, _scatterPlot.Axis(3).Line, _scatterPlot.Axis(3).LineAddEnds, _decimalPlaces)
             Case SplitButton6.Name
-                _errorCode = 305
+                _ghostAction = 305
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(55430), SplitButton6, _scatterPlot.Axis(0).GridMajor.Line, _scatterPlot.Axis(0).GridMajor.LineAddEnds, _decimalPlaces)
                 ' The clone comes after the dialog returns, so the edited axis 0 major grid is
                 ' what reaches axis 1. Editing axis 1 on its own would not survive the next edit
                 ' made here.
                 _scatterPlot.Axis(1).GridMajor.Line = CType(_scatterPlot.Axis(0).GridMajor.Line.Clone(), Reporting.LegendStructures.LineGroupsStructure)
             Case SplitButton5.Name
-                _errorCode = 306
+                _ghostAction = 306
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(55499), SplitButton5, _scatterPlot.Axis(0).GridMinor.Line, _scatterPlot.Axis(0).GridMinor.LineAddEnds, _decimalPlaces)
                 _scatterPlot.Axis(1).GridMinor.Line = CType(_scatterPlot.Axis(0).GridMinor.Line.Clone(), Reporting.LegendStructures.LineGroupsStructure)
             Case SplitButton4.Name
-                _errorCode = 309
+                _ghostAction = 309
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(55568), SplitButton4, _scatterPlot.GridLine1(1).Line, _scatterPlot.GridLine1(1).LineAddEnds, _decimalPlaces)
             Case SplitButton32.Name
-                _errorCode = 310
+                _ghostAction = 310
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(55635), SplitButton32, _scatterPlot.GridLine2(1).Line, _scatterPlot.GridLine2(1).LineAddEnds, _decimalPlaces)
             Case SplitButton10.Name
-                _errorCode = 307
+                _ghostAction = 307
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(55702), SplitButton10, _scatterPlot.Axis(3).GridMajor.Line, _scatterPlot.Axis(3).GridMajor.LineAddEnds, _decimalPlaces)
                 ' Axis 3 drives and axis 2 follows, the same as in ApplySelectedLine.
                 _scatterPlot.Axis(2).GridMajor.Line = CType(_scatterPlot.Axis(3).GridMajor.Line.Clone(), Reporting.LegendStructures.LineGroupsStructure)
             Case SplitButton9.Name
-                _errorCode = 308
+                _ghostAction = 308
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(55771), SplitButton9, _scatterPlot.Axis(3).GridMinor.Line, _scatterPlot.Axis(3).GridMinor.LineAddEnds, _decimalPlaces)
                 _scatterPlot.Axis(2).GridMinor.Line = CType(_scatterPlot.Axis(3).GridMinor.Line.Clone(), Reporting.LegendStructures.LineGroupsStructure)
             Case SplitButton8.Name
-                _errorCode = 311
+                _ghostAction = 311
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(55568), SplitButton8, _scatterPlot.GridLine1(0).Line, _scatterPlot.GridLine1(0).LineAddEnds, _decimalPlaces)
             Case SplitButton7.Name
-                _errorCode = 312
+                _ghostAction = 312
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(55840), SplitButton7, _scatterPlot.GridLine2(0).Line, _scatterPlot.GridLine2(0).LineAddEnds, _decimalPlaces)
             Case SplitButton012.Name
-                _errorCode = 329
+                _ghostAction = 329
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(55907), SplitButton012, _scatterPlot.PD.BackgroundFrame, _scatterPlot.PD.BackgroundFrameAddEnds, _decimalPlaces)
             Case ExportSplitButton.Name
-                _errorCode = 319
+                _ghostAction = 319
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(55964), ExportSplitButton, _scatterPlot.Legend.Frame, _scatterPlot.Legend.FrameAddEnds, _decimalPlaces)
             Case SplitButton1.Name
                 ' The title and the line index both use this 1-based number, so list item 2 edits
                 ' Line(3) and shows 3 in the title.
                 Dim X As Integer = CheckedList5.SelectedIndex + 1
-                _errorCode = 320
+                _ghostAction = 320
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(56013) & X.ToString & Reporting.StringTable.ReadString(55239), SplitButton1, _scatterPlot.Line(X).Line, _scatterPlot.Line(X).LineAddEnds, _decimalPlaces)
             Case SplitButton01.Name
-                _errorCode = 328
+                _ghostAction = 328
                 Reporting.AxisHelper.ShowLineStyleDialog(Reporting.StringTable.ReadString(56044), SplitButton01, _scatterPlot.Sun.Line, _scatterPlot.Sun.LineAddEnds, _decimalPlaces)
         End Select
         ' Redraws after every branch, as ApplySelectedLine does.

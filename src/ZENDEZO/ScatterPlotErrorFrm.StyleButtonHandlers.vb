@@ -26,20 +26,20 @@ Partial Public Class ScatterPlotErrorFrm
 
     Private Sub OnColorTargetClicked(d As Object, e As EventArgs)
         Dim clickedButton As SplitButton = d
-        ' _errorCode is set before each EditFill, so it names the fill being edited while the
+        ' _ghostAction is set before each EditFill, so it names the fill being edited while the
         ' editor runs.
         Select Case clickedButton.Name
             Case SplitButton02.Name
-                _errorCode = 44
+                _ghostAction = 44
                 PlotRenderer3.EditFill(SplitButton02, _scatterPlot.PD.BackgroundFill, _decimalPlaces)
             Case SplitButton01.Name
-                _errorCode = 45
+                _ghostAction = 45
                 PlotRenderer3.EditFill(SplitButton01, _scatterPlot.PD.InteriorFill, _decimalPlaces)
             Case PrintSplitButton.Name
-                _errorCode = 43
+                _ghostAction = 43
                 PlotRenderer3.EditFill(PrintSplitButton, _scatterPlot.Legend.Fill, _decimalPlaces)
             Case GetSplit2.Name
-                _errorCode = 50
+                _ghostAction = 50
                 PlotRenderer3.EditFill(GetSplit2, _scatterPlot.Line45Fill, _decimalPlaces)
         End Select
         StartRenderWorker()
@@ -71,7 +71,7 @@ Partial Public Class ScatterPlotErrorFrm
                 ' Stored symbol groups are 1-based: selecting row 2 edits Group(3), and the dialog
                 ' title ends in "3".
                 Dim Extra As Integer = CheckedList6.SelectedIndex + 1
-                _errorCode = 46
+                _ghostAction = 46
                 SelectedSymbolIndex = Extra
                 ' The group is passed to the editor, then redrawn, so the button image shows the
                 ' edited symbol.

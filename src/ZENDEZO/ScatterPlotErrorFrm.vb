@@ -881,7 +881,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
     ''' <summary>
     ''' Starts at 0, so it reads as 0 until code assigns another value.
     ''' </summary>
-    Private _errorCode As Integer
+    Private _ghostAction As Integer
 
     ''' <summary>
     ''' The fields from here down are Friend, so any code in the same assembly can read or replace
@@ -914,7 +914,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
     ''' it.
     ''' </summary>
     Friend _scaleFactor As Double
-    Friend _gridSize As Integer
+    Friend _ghostLinePart As Integer
     Friend _boxPlotBorder As BorderBoxPlotType
     Friend _dotPlotBorder As BorderDotPlotType
     Friend _dTraceBorder As BorderDTraceType
