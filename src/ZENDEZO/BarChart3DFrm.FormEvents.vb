@@ -88,12 +88,12 @@ Partial Public NotInheritable Class BarChart3DFrm
         ' The splitter defaults are applied only on the first load. HandleSplitterMoved ignores
         ' moves until _eventsWired is set, so the distances set here are not clamped.
         If Not _eventsWired Then
-            _lastHeight = ImageFactory.ScaleX(610)
-            _lastWidth = _lastHeight 'defaults to 610
+            _defaultSplitterDistance = ImageFactory.ScaleX(610)
+            _savedSplitterDistance = _defaultSplitterDistance 'defaults to 610
 
-            ' _lastHeight is the upper limit for this splitter; HandleSplitterMoved pulls any
+            ' _defaultSplitterDistance is the upper limit for this splitter; HandleSplitterMoved pulls any
             ' larger distance back to it.
-            GetSplitContainer1().SplitterDistance = _lastHeight
+            GetSplitContainer1().SplitterDistance = _defaultSplitterDistance
 
             SplitContainer2.SplitterDistance = ImageFactory.ScaleX(117)
 
@@ -191,7 +191,7 @@ Partial Public NotInheritable Class BarChart3DFrm
         ' _hasChanges is false. The main container is always updated.
         If Not _hasChanges Then
             splitContainer = GetSplitContainer1()
-            ChartHelpers.SetSplitPanelCollapse(_lastWidth, splitContainer)
+            ChartHelpers.SetSplitPanelCollapse(_savedSplitterDistance, splitContainer)
             SplitContainer1 = splitContainer
         End If
         splitContainer = GetSplitContainer()
@@ -215,14 +215,14 @@ Partial Public NotInheritable Class BarChart3DFrm
     Private Sub HandleSplitterMoved(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.SplitterEventArgs) Handles SplitContainer1.SplitterMoved
 
         If _eventsWired Then
-            ' The splitter may not move past _lastHeight. The distance it ends at becomes
-            ' _lastWidth, which HandleResize reuses.
-            If GetSplitContainer1().SplitterDistance > _lastHeight Then
-                GetSplitContainer1().SplitterDistance = _lastHeight
+            ' The splitter may not move past _defaultSplitterDistance. The distance it ends at becomes
+            ' _savedSplitterDistance, which HandleResize reuses.
+            If GetSplitContainer1().SplitterDistance > _defaultSplitterDistance Then
+                GetSplitContainer1().SplitterDistance = _defaultSplitterDistance
             End If
-            _lastWidth = GetSplitContainer1().SplitterDistance
+            _savedSplitterDistance = GetSplitContainer1().SplitterDistance
             Dim splitContainer As SplitContainer = GetSplitContainer1()
-            ChartHelpers.SetSplitPanelCollapse(_lastWidth, splitContainer)
+            ChartHelpers.SetSplitPanelCollapse(_savedSplitterDistance, splitContainer)
             SplitContainer1 = splitContainer
         End If
 

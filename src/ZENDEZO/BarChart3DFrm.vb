@@ -690,8 +690,8 @@ Partial Public NotInheritable Class BarChart3DFrm
     ''' Both start at 0, so the first comparison against a real size such as 640 by 480 always finds
     ''' a difference.
     ''' </summary>
-    Private _lastWidth As Integer
-    Private _lastHeight As Integer
+    Private _savedSplitterDistance As Integer
+    Private _defaultSplitterDistance As Integer
     ''' <summary>
     ''' These strings start as Nothing. The &amp; operator treats Nothing as an empty string, so "x"
     ''' &amp; _fontName gives "x". Calling a member such as Length or Trim on an unset field throws
