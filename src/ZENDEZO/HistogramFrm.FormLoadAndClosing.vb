@@ -37,15 +37,15 @@ Partial Public NotInheritable Class HistogramFrm
 
         _boolSetting2 = True
 
-        ' Cancellation is requested only when _intSetting26 is 1; with any other value the worker
+        ' Cancellation is requested only when _busyState is 1; with any other value the worker
         ' is not touched.
-        If _intSetting26 = 1 Then
+        If _busyState = 1 Then
             HistogramWorker.CancelAsync()
         End If
 
         'Check to see if meta file exists
         If PathHelper.IsEmptyName(ScatterPlot.ScatterParms.MetaFileName) <> 0 Then
-            If _intSetting26 = 0 Then
+            If _busyState = 0 Then
                 PathHelper.DeleteDataFile(ScatterPlot.ScatterParms.MetaFileName)
             End If
         End If
@@ -55,7 +55,7 @@ Partial Public NotInheritable Class HistogramFrm
     Private Sub OnFormLoad(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         ' Held at 1 for the whole load and set back to 0 at the end, so it is non-zero only while
         ' the form is loading.
-        _intSetting25 = 1
+        _isLoading = 1
 
         'Turn off Test License
         ButtonNC1.Visible = GlobalSettings.CurrentProjectInfo.License = Licensing.myLicense.Test
@@ -183,7 +183,7 @@ Partial Public NotInheritable Class HistogramFrm
 
         _initialized = True
 
-        _intSetting25 = 0
+        _isLoading = 0
 
         StartBackgroundRedraw()
 

@@ -204,16 +204,16 @@ Partial Public NotInheritable Class HistogramFrm
         If _initialized = False Then Exit Sub
 
         ' RunWorkerAsync throws while the worker is busy. So a run starts only when both flags are
-        ' 0. Otherwise the request is recorded in _intSetting27 instead of starting a second run.
-        If _intSetting26 = 0 And _intSetting25 = 0 Then
-            _intSetting26 = 1
+        ' 0. Otherwise the request is recorded in _pendingRefresh instead of starting a second run.
+        If _busyState = 0 And _isLoading = 0 Then
+            _busyState = 1
             ' Scatter data is refilled only for init type 1, and only once per group change,
             ' because the flag is cleared right after.
             If ScatterPlot.ScatterParms.GraphicsInitType = 1 AndAlso _exGroupsChanged = 1 Then
                 HistogramAxis.FillScatterData(_histogram.ExtentLimits, ScatterPlot)
                 _exGroupsChanged = 0
             End If
-            _intSetting27 = 0
+            _pendingRefresh = 0
             Dim Worker As BackgroundWorker = HistogramWorker
             ' The worker receives the histogram at index 0 and the scatter plot at index 1.
             Dim Args(1) As Object
@@ -221,7 +221,7 @@ Partial Public NotInheritable Class HistogramFrm
             Args(1) = ScatterPlot
             Worker.RunWorkerAsync(Args)
         Else
-            _intSetting27 = 1
+            _pendingRefresh = 1
         End If
     End Sub
 

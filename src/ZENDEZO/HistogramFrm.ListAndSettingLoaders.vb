@@ -448,9 +448,9 @@ Partial Class HistogramFrm
 
         ' This is cleared on every completion, cancelled or not, and before the restart check
         ' below.
-        _intSetting26 = 0
+        _busyState = 0
 
-        If _intSetting27 = 1 Then
+        If _pendingRefresh = 1 Then
             StartBackgroundRedraw()
         End If
 

@@ -25,9 +25,9 @@ Partial Public NotInheritable Class HistogramFrm
     Private _tLabIndexes(11) As Integer
     Private _boolSetting4 As Boolean = False
     Private _boolSetting5 As Boolean = False
-    Private _intSetting25 As Integer = 1
-    Private _intSetting26 As Integer = 0
-    Private _intSetting27 As Integer = 0
+    Private _isLoading As Integer = 1
+    Private _busyState As Integer = 0
+    Private _pendingRefresh As Integer = 0
 
     Public Sub New()
         InitializeDesignerComponent()

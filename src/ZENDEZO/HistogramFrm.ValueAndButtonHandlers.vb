@@ -138,11 +138,11 @@ Partial Public NotInheritable Class HistogramFrm
         _histogram.ApplyDefaults(PlotMode, ScatterPlot.ScatterParms.PlotSubType)
         Reporting.AxisHelper.ApplyAxisLabels(_histogram.Axis, ScatterPlot.ScatterParms.Labels)
 
-        ' _intSetting25 is 1 only while InitializeComponent runs; if that call throws, it stays at
+        ' _isLoading is 1 only while InitializeComponent runs; if that call throws, it stays at
         ' 1.
-        _intSetting25 = 1
+        _isLoading = 1
         InitializeComponent()
-        _intSetting25 = 0
+        _isLoading = 0
 
         Cursor.Current = Cursors.Default
         StartBackgroundRedraw()
@@ -171,11 +171,11 @@ Partial Public NotInheritable Class HistogramFrm
                 _histogram.LoadFromText(Reporting.FormatTextConverter.DeCode(MyString))
 
                 ' The controls are rebuilt from the loaded settings before the redraw.
-                _intSetting25 = 1
+                _isLoading = 1
                 Try
                     InitializeComponent()
                 Finally
-                    _intSetting25 = 0
+                    _isLoading = 0
                 End Try
                 StartBackgroundRedraw()
             End If

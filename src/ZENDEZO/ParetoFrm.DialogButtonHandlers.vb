@@ -186,9 +186,9 @@ Partial Public NotInheritable Class ParetoFrm
         AxisHelper.ApplyAxisLabels(_barChart.Axis, BoxPlot.SPL.Labels)
         ' The flag is 1 only for the duration of LoadChartSettings and is reset to 0 straight
         ' after; keep the set and the reset paired around the call.
-        _intValue16 = 1
+        _isLoading = 1
         LoadChartSettings()
-        _intValue16 = 0
+        _isLoading = 0
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         StartBackgroundRedraw()
     End Sub
@@ -209,11 +209,11 @@ Partial Public NotInheritable Class ParetoFrm
                 tr.Close()
                 ' String_to_DT reverses the DT_to_String used by Save, so a saved file loads back.
                 _barChart.LoadFromParts(FormKind, FormatTextConverter.String_to_DT(sft))
-                _intValue16 = 1
+                _isLoading = 1
                 Try
                     LoadChartSettings()
                 Finally
-                    _intValue16 = 0
+                    _isLoading = 0
                 End Try
                 StartBackgroundRedraw()
             End If

@@ -22,7 +22,7 @@ Namespace ZENDEZO
 
 
             ' Holds 1 while the load runs and is cleared to 0 at its end.
-            _intValue16 = 1
+            _isLoading = 1
             With BoxPlot.SPL : .Formtype = FormKind : End With
 
             Cursor.Current = Cursors.WaitCursor
@@ -148,7 +148,7 @@ Namespace ZENDEZO
             ' The splitter, resize and gap handlers exit early until this is set, so the layout
             ' done during load neither clamps splitters nor starts extra redraws.
             _eventsWired = True
-            _intValue16 = 0
+            _isLoading = 0
 
 
             Call StartBackgroundRedraw()
@@ -197,10 +197,10 @@ Namespace ZENDEZO
 
             ' CancelAsync only requests a stop: the worker has to check CancellationPending, and
             ' the call throws InvalidOperationException unless WorkerSupportsCancellation is set.
-            If _intValue17 = 1 Then BackgroundWorker.CancelAsync()
+            If _busyState = 1 Then BackgroundWorker.CancelAsync()
 
             If PathHelper.IsEmptyName(BoxPlot.SPL.MetaFileName) Then
-                If _intValue17 = 0 Then PathHelper.DeleteMetaFile(BoxPlot.SPL.MetaFileName)
+                If _busyState = 0 Then PathHelper.DeleteMetaFile(BoxPlot.SPL.MetaFileName)
 
             End If
 

@@ -339,10 +339,10 @@ Partial Public NotInheritable Class ParetoFrm
             _intValue13 = _intValue13 + 1
         End If
         ' This reset and the follow-up redraw check run whether or not the pass was cancelled.
-        _intValue17 = 0
-        ' When _intValue18 is 1, another background redraw starts as soon as this one has
+        _busyState = 0
+        ' When _pendingRefresh is 1, another background redraw starts as soon as this one has
         ' finished.
-        If _intValue18 = 1 Then
+        If _pendingRefresh = 1 Then
             StartBackgroundRedraw()
         End If
         ' Runs after the preview load above, so the file is still there when it is read.

@@ -262,12 +262,12 @@ Partial Public NotInheritable Class ParetoFrm
 		' not start the worker.
 		If Not _eventsWired Then Exit Sub
 		
-		' _intValue17 or _intValue16 marks a redraw as busy. A request made while busy only sets
-		' _intValue18 instead of calling RunWorkerAsync again, which would throw while the worker
+		' _busyState or _isLoading marks a redraw as busy. A request made while busy only sets
+		' _pendingRefresh instead of calling RunWorkerAsync again, which would throw while the worker
 		' is still running.
-		If _intValue17 = 0 And _intValue16 = 0 Then
+		If _busyState = 0 And _isLoading = 0 Then
 			
-			_intValue17 = 1
+			_busyState = 1
 			
 			If BoxPlot.SPL.GraphicsInitType = 1 Then
 				If _groupCountChanged = 1 Then 'R72 plot
@@ -278,10 +278,10 @@ Partial Public NotInheritable Class ParetoFrm
 				End If
 			End If
 			
-			_intValue18 = 0
+			_pendingRefresh = 0
 			BackgroundWorker.RunWorkerAsync(New Object() {_barChart, BoxPlot})
 		Else
-			_intValue18 = 1
+			_pendingRefresh = 1
 		End If
 		
 	End Sub

@@ -17,9 +17,9 @@ Namespace ZENDEZO
         Private _intArray2(16) As Integer
         Private _isFlagSet4 As Boolean = False
         Private _isFlagSet5 As Boolean = False
-        Private _intValue16 As Integer = 1
-        Private _intValue17 As Integer = 0
-        Private _intValue18 As Integer = 0
+        Private _isLoading As Integer = 1
+        Private _busyState As Integer = 0
+        Private _pendingRefresh As Integer = 0
         Private _collection As Collection = New Collection()
         Private _intValue19 As Integer = 0
         Private _intValue20 As Integer = 0
