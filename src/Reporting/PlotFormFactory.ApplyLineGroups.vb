@@ -163,7 +163,7 @@ Partial Module PlotFormFactory
                     objFrm = Nothing
                 Case ZENDEZO.Enums._FormType.ContourPlotFrm
                     Dim objFrm As ZENDEZO.ContourPlotFrm = My.Forms.ContourPlotFrm
-                    objFrm._intSetting6 = 0
+                    objFrm._ghostLinePart = 0
                     objFrm._lineGroups = lineGroups.Clone
                     ' This form refreshes through ApplyContourPlotSetting instead of GhostReset.
                     ' KMPlotFrm and QCPlotFrm below also use their own refresh methods.

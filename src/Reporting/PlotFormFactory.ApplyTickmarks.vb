@@ -162,7 +162,7 @@ Partial Module PlotFormFactory
             ' GhostReset.
             Case _FormType.ContourPlotFrm
                 With ContourPlotFrm
-                    ._intSetting6 = 0
+                    ._ghostLinePart = 0
                     ._tickmarkStructure = CType(tickmarks.Clone(), TickmarkStructure)
                     .ApplyContourPlotSetting()
                 End With

@@ -134,7 +134,7 @@ Namespace Reporting
                     ' of GhostReset. The settings are still assigned before the apply call.
                     Case _FormType.ContourPlotFrm
                         With AppHost.Forms.ContourPlotFrm
-                            ._intSetting6 = 1
+                            ._ghostLinePart = 1
                             ._lineAddEnds = DirectCast(lineEnds.Clone, LegendStructures.LineAddEndsType)
                             .ApplyContourPlotSetting()
                         End With

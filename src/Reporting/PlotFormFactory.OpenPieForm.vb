@@ -134,7 +134,7 @@ Friend Module PlotFormFactory
                 ' than GhostReset.
                 Case Enums._FormType.ContourPlotFrm
                     With AppHost.ActiveDataFactory.GetContourPlotFrm()
-                        ._intSetting6 = 0
+                        ._ghostLinePart = 0
                         ._textLineStructure = textLine.Clone()
                         .ApplyContourPlotSetting()
                     End With

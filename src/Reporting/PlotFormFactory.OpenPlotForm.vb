@@ -111,7 +111,7 @@ Partial Module PlotFormFactory
             ' The remaining cases call a form-specific apply method in place of GhostReset.
             Case _FormType.ContourPlotFrm
                 With AppHost.Forms.ContourPlotFrm
-                    ._intSetting6 = 0
+                    ._ghostLinePart = 0
                     ._metaType = CType(g.Clone(), LegendStructures.MetaType)
                     .ApplyContourPlotSetting()
                 End With

@@ -219,7 +219,7 @@ Partial Module PlotFormFactory
                 ' project, macro and script IDs are not passed to them.
                 Case _FormType.ContourPlotFrm
                     Dim frm As ContourPlotFrm = My.Forms.ContourPlotFrm
-                    frm._intSetting6 = 0
+                    frm._ghostLinePart = 0
                     frm.ApplyContourPlotSetting()
 
                     frm = Nothing

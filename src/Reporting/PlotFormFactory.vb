@@ -176,7 +176,7 @@ Partial Module PlotFormFactory
                     End With
                 Case ZENDEZO.Enums._FormType.ContourPlotFrm
                     With AppContext.FormFactory.GetContourPlotFrm()
-                        ._intSetting6 = 0
+                        ._ghostLinePart = 0
                         ._primaryAxisParms = xAxisParms.Clone
                         ._secondaryAxisParms = yAxisParms.Clone
                         ' This form has no GhostReset call. ApplyContourPlotSetting is called last

@@ -86,8 +86,8 @@ Partial Public NotInheritable Class ContourPlotFrm
             Case 45
                 ContourPlot.PlotData.InteriorFill = _fillStructure.Clone
             Case 46
-                ' _intSetting7 chooses which ExtraSymbols group receives the symbol.
-                ContourPlot.ExtraSymbols.Group(_intSetting7) = _symbolStructure.Clone
+                ' SelectedSymbolIndex chooses which ExtraSymbols group receives the symbol.
+                ContourPlot.ExtraSymbols.Group(SelectedSymbolIndex) = _symbolStructure.Clone
             Case 47
                 ContourPlot.DataSymbol = _symbolStructure.Clone
             ' Codes 101 to 108 write the same titles as codes 1 to 8. The axis codes after them
@@ -171,31 +171,31 @@ Partial Public NotInheritable Class ContourPlotFrm
                 ContourPlot.Axis(3).Ref.Format = _numberFormatStructure.Clone
             Case 235
                 ContourPlot.ContourValLabs.Format = _numberFormatStructure.Clone
-            ' For codes 301 to 312, _intSetting6 picks the part: 0 sets Line and 1 sets
+            ' For codes 301 to 312, _ghostLinePart picks the part: 0 sets Line and 1 sets
             ' LineAddEnds. Any other value leaves the axis unchanged.
             Case 301
-                Select Case _intSetting6
+                Select Case _ghostLinePart
                     Case Is = 0
                         ContourPlot.Axis(0).Line = _lineGroups.Clone
                     Case Is = 1
                         ContourPlot.Axis(0).LineAddEnds = _lineAddEnds.Clone
                 End Select
             Case 302
-                Select Case _intSetting6
+                Select Case _ghostLinePart
                     Case Is = 0
                         ContourPlot.Axis(1).Line = _lineGroups.Clone
                     Case Is = 1
                         ContourPlot.Axis(1).LineAddEnds = _lineAddEnds.Clone
                 End Select
             Case 303
-                Select Case _intSetting6
+                Select Case _ghostLinePart
                     Case Is = 0
                         ContourPlot.Axis(2).Line = _lineGroups.Clone
                     Case Is = 1
                         ContourPlot.Axis(2).LineAddEnds = _lineAddEnds.Clone
                 End Select
             Case 304
-                Select Case _intSetting6
+                Select Case _ghostLinePart
                     Case Is = 0
                         ContourPlot.Axis(3).Line = _lineGroups.Clone
                     Case Is = 1
@@ -204,7 +204,7 @@ Partial Public NotInheritable Class ContourPlotFrm
             ' A grid style is applied to Axis(0) and Axis(1) together, each with its own Clone
             ' result, so the two axes stay in step.
             Case 305
-                Select Case _intSetting6
+                Select Case _ghostLinePart
                     Case Is = 0
                         ContourPlot.Axis(0).GridMajor.Line = _lineGroups.Clone
                         ContourPlot.Axis(1).GridMajor.Line = _lineGroups.Clone
@@ -213,7 +213,7 @@ Partial Public NotInheritable Class ContourPlotFrm
                         ContourPlot.Axis(1).GridMajor.LineAddEnds = _lineAddEnds.Clone
                 End Select
             Case 306
-                Select Case _intSetting6
+                Select Case _ghostLinePart
                     Case Is = 0
                         ContourPlot.Axis(0).GridMinor.Line = _lineGroups.Clone
                         ContourPlot.Axis(1).GridMinor.Line = _lineGroups.Clone
@@ -223,7 +223,7 @@ Partial Public NotInheritable Class ContourPlotFrm
                 End Select
             ' Codes 307 and 308 apply the grid style to Axis(3) and Axis(2) together.
             Case 307
-                Select Case _intSetting6
+                Select Case _ghostLinePart
                     Case Is = 0
                         ContourPlot.Axis(3).GridMajor.Line = _lineGroups.Clone
                         ContourPlot.Axis(2).GridMajor.Line = _lineGroups.Clone
@@ -232,7 +232,7 @@ Partial Public NotInheritable Class ContourPlotFrm
                         ContourPlot.Axis(2).GridMajor.LineAddEnds = _lineAddEnds.Clone
                 End Select
             Case 308
-                Select Case _intSetting6
+                Select Case _ghostLinePart
                     Case Is = 0
                         ContourPlot.Axis(3).GridMinor.Line = _lineGroups.Clone
                         ContourPlot.Axis(2).GridMinor.Line = _lineGroups.Clone
@@ -243,28 +243,28 @@ Partial Public NotInheritable Class ContourPlotFrm
             ' Codes 309 and 310 write index 1 of GridLine1 and GridLine2, and codes 311 and 312
             ' write index 0.
             Case 309
-                Select Case _intSetting6
+                Select Case _ghostLinePart
                     Case Is = 0
                         ContourPlot.GridLine1(1).Line = _lineGroups.Clone
                     Case Is = 1
                         ContourPlot.GridLine1(1).LineAddEnds = _lineAddEnds.Clone
                 End Select
             Case 310
-                Select Case _intSetting6
+                Select Case _ghostLinePart
                     Case Is = 0
                         ContourPlot.GridLine2(1).Line = _lineGroups.Clone
                     Case Is = 1
                         ContourPlot.GridLine2(1).LineAddEnds = _lineAddEnds.Clone
                 End Select
             Case 311
-                Select Case _intSetting6
+                Select Case _ghostLinePart
                     Case Is = 0
                         ContourPlot.GridLine1(0).Line = _lineGroups.Clone
                     Case Is = 1
                         ContourPlot.GridLine1(0).LineAddEnds = _lineAddEnds.Clone
                 End Select
             Case 312
-                Select Case _intSetting6
+                Select Case _ghostLinePart
                     Case Is = 0
                         ContourPlot.GridLine2(0).Line = _lineGroups.Clone
                     Case Is = 1

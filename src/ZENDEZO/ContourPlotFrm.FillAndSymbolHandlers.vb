@@ -84,7 +84,7 @@ Partial Public NotInheritable Class ContourPlotFrm
                 SelH = CheckedList05.SelectedIndex + 1
                 OperationCode = 46
                 ' Keeps the number of the group being edited.
-                _intSetting7 = SelH
+                SelectedSymbolIndex = SelH
                 ' The dialog title is the table string followed by the group number, e.g. group 2
                 ' ends in "2".
                 PlotRenderer3.EditSymbol(ContourPlot.ExtraSymbols.Group(SelH), StringTable.ReadString(56079) & SelH.ToString, FormType)

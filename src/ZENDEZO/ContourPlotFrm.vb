@@ -881,14 +881,14 @@ Partial Public NotInheritable Class ContourPlotFrm
     Friend _fillGroups As FillGroupsStructure
     Friend _lineAddEnds As LineAddEndsType
     Friend _numberFormatStructure As NumberFormatStructure
-    Friend _intSetting6 As Integer
+    Friend _ghostLinePart As Integer
     Friend _metaType As MetaType
     ''' <summary>
     ''' Cancelled starts as False and stays False unless code on this form sets it. A caller that
     ''' reads it after the dialog closes sees False for any path that never assigns it.
     ''' </summary>
     Friend Cancelled As Boolean
-    Private _intSetting7 As Integer
+    Private SelectedSymbolIndex As Integer
     Private _majorTicksAxis23 As Integer
     Private _majorTicksAxis01 As Integer
     Private _minorTicksAxis23 As Integer
