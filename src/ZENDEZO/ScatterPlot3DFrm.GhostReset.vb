@@ -109,14 +109,14 @@ Partial Class ScatterPlot3DFrm
 
             'Symbols
             Case 46
-                ' _intValue7 picks the symbol group. It must be a valid index into Group for the
+                ' SelectedSymbolIndex picks the symbol group. It must be a valid index into Group for the
                 ' collection being restored.
-                Plot.ExtraSymbols.Group(_intValue7) = _symbolStructure.Clone()
+                Plot.ExtraSymbols.Group(SelectedSymbolIndex) = _symbolStructure.Clone()
             Case 47
-                ' Ids 47 and 48 restore the same target, Symbols.Group(_intValue7).
-                Plot.Symbols.Group(_intValue7) = _symbolStructure.Clone()
+                ' Ids 47 and 48 restore the same target, Symbols.Group(SelectedSymbolIndex).
+                Plot.Symbols.Group(SelectedSymbolIndex) = _symbolStructure.Clone()
             Case 48
-                Plot.Symbols.Group(_intValue7) = _symbolStructure.Clone()
+                Plot.Symbols.Group(SelectedSymbolIndex) = _symbolStructure.Clone()
             Case 49
                 ' _ghostLinePart says which part of the line was saved: 0 for the line style, 1 for
                 ' its end decorations. Any other value restores nothing. The same switch is used

@@ -89,7 +89,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
         Select Case CD.Name
             Case SplitButton2.Name : Index = CheckedListBoxNc6.SelectedIndex + 1
                 ' Remembers which group is open in the symbol editor.
-                _ghostAction = 46 : _intValue7 = Index
+                _ghostAction = 46 : SelectedSymbolIndex = Index
                 PlotRenderer3.EditSymbol(Plot.ExtraSymbols.Group(Index), StringTable.ReadString(56079) + Index.ToString, CInt(_formType))
                 PlotFormFactory.DrawSymbolImage(3, Plot.ExtraSymbols.Group(Index), SplitButton2.Image)
         End Select

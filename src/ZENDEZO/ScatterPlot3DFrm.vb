@@ -1105,7 +1105,7 @@ Partial Public NotInheritable Class ScatterPlot3DFrm
     Friend _flag1 As Boolean
     Friend _plotSettings As ScatterPlot3DInType
 
-    Dim _intValue7 As Integer
+    Dim SelectedSymbolIndex As Integer
     Dim _intValue13 As Integer
     Dim _intValue14 As Integer
     ''' <summary>
