@@ -67,7 +67,7 @@ Partial Friend NotInheritable Class ProfileCalculator
 
         _sectionLabel = StringTable.ReadString(37525) & _arOrder & StringTable.ReadString(37484) & _differenceOrder & StringTable.ReadString(37484) & _maOrder & StringTable.ReadString(37224)
         Call ListSamples.RemoveAllOccurrences(_sectionLabel, StringTable.ReadString(50523))
-        ' With no groups per row, a fixed label replaces the count breakdown.
+        ' With no seasonal period, a fixed label replaces the seasonal order text.
         If _seasonalPeriod = 0 Then
             _seasonalOrderText = StringTable.ReadString(934533)
         Else
