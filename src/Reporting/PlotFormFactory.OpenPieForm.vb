@@ -163,8 +163,8 @@ Friend Module PlotFormFactory
             Select Case formType
                 Case Enums._FormType.PieChartFrm
                     With AppHost.ActiveDataFactory.GetPieChartFrm()
-                        ' _sliceIndex is zeroed here too, as in the pie case of CreateForm, so
-                        ' both paths leave the pie window at the same index before refreshing.
+                        ' _ghostLinePart is zeroed here too, as in the pie case of CreateForm, so
+                        ' both paths leave the pie window at the same line part before refreshing.
                         ._ghostLinePart = 0
                         ._textPieLineData = textLine.Clone()
                         .GhostReset()

@@ -63,7 +63,8 @@ Partial Friend NotInheritable Class ProfileCalculator
             ' For example, _arOrder = 1 and _maOrder = 1 give 8.
             _blockSize = 4 * (_arOrder + _maOrder)
         Else
-            ' For example, F = 1, D = 0, A = 1, B = 0 and 12 groups give 2 + 12 + 1 = 15.
+            ' For example, _arOrder = 1, _maOrder = 0, _seasonalArOrder = 1, _seasonalMaOrder = 0 and
+            ' _seasonalPeriod = 12 give 2 + 12 + 1 = 15.
             _blockSize = 2 * (_arOrder + _maOrder) + (_seasonalArOrder * _seasonalPeriod + _seasonalMaOrder * _seasonalPeriod) + 1
         End If
         ' The data is padded by a band on each side. For example, a block of 8 and 88 rows give 8
@@ -81,8 +82,8 @@ Partial Friend NotInheritable Class ProfileCalculator
         _coefficientCount = _arOrder + _seasonalArOrder + _maOrder + _seasonalMaOrder
         ReDim _coefficientCodes(_coefficientCount) ' Variable labels
         ReDim _coefficientLabels(_coefficientCount)
-        ' Labels run F, A, D, B, matching the order of the effect arrays passed to
-        ' SmoothAndMeasure. Rows of the correlation matrix follow this order. Codes stay distinct
+        ' Labels run _arOrder, _seasonalArOrder, _maOrder, _seasonalMaOrder, matching the order of
+        ' the effect arrays passed to SmoothAndMeasure. Rows of the correlation matrix follow this order. Codes stay distinct
         ' only while each count is below 1000.
         _coefficientNumber = 0
         'Covariates

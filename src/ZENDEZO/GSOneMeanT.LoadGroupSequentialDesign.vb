@@ -1158,7 +1158,7 @@ Partial Public NotInheritable Class GSOneMeanT
 
         ' adjust boundaries for incremental futility
         If SimulationFlag <> 0 Then
-            ' Futility bounds are adjusted only when SimulationFlag is set and the output mode is 0.
+            ' AdjustFutilityBounds runs only when SimulationFlag is set and the output mode is 0.
             If _outputMode = 0 Then
                 Call AdjustFutilityBounds()
             End If
