@@ -89,16 +89,14 @@ Friend NotInheritable Class SelectAllUndoAction
             Else
                 Cursor.Current = Cursors.WaitCursor
                 Dim tmpValue As Object = Nothing
-                Dim columnOffset As Integer = 0
-                Dim rowOffset As Integer = 0
                 For rangeIndex As Integer = 0 To Me.LastIndex
                     selectionRange = Me.Ranges(rangeIndex)
                     Dim rowCount As Integer = selectionRange.RowCount
                     ' The counters are 1-based offsets: cell (Row + r - 1, Column + c - 1) for r
                     ' in 1..RowCount.
-                    For rowOffset = 1 To rowCount
+                    For rowOffset As Integer = 1 To rowCount
                         Dim columnCount As Integer = selectionRange.ColumnCount
-                        For columnOffset = 1 To columnCount
+                        For columnOffset As Integer = 1 To columnCount
                             Me.sheet.SetValue(
                                 selectionRange.Row + rowOffset -
                                 1, selectionRange.Column +
