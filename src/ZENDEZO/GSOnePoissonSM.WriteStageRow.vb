@@ -33,12 +33,12 @@ Partial Public NotInheritable Class GSOnePoissonSM
         ' Look holds per-look values, so _lookTypes needs at least Look + 1 entries.
         If Look = _lookTypes(0).NumStagesFinal Then
             rCnt = 0
-            Dim rCntwasjustincemented As Integer = 0
+            Dim headerWritten As Integer = 0
 
             ' rCnt was just reset to 0, so the heading block runs on every call that gets this
             ' far.
-            If rCnt = 0 Or rCntwasjustincemented = 0 Then
-                rCntwasjustincemented = 1
+            If rCnt = 0 Or headerWritten = 0 Then
+                headerWritten = 1
                 AutoReportModule.SetReportTitleOnly(StringTable.ReadString(1125449) & Look.ToString & StringTable.ReadString(37224), 0, _heReport)
 
                 If _exportMode = 0 Then

@@ -29,8 +29,8 @@ Namespace ZENDEZO
 			ReDim _choiceFlags.Hypo(_choiceFlags.MaxAllowed)
 			' Both exit paths restore these two globals, so they must be saved before summary
 			' input zeroes them.
-			_sectionCount = GlobalSettings.ValueFontSize
-			_rowCount = GlobalSettings.RightMarginValue
+			_savedValueFontSize = GlobalSettings.ValueFontSize
+			_savedRightMarginValue = GlobalSettings.RightMarginValue
 			' Errors raised before this line reach the caller instead of the handler below.
 			On Error GoTo ErrorHandler
 			_bootSettings.RandomSeed = SpecialFunctions.ToDouble2(_panelObjects(35).V(0))
@@ -216,8 +216,8 @@ Namespace ZENDEZO
 ' The normal exit, and runtime errors after they are reported, restore the saved globals and the
 ' output view.
 ExitProc:
-			GlobalSettings.ValueFontSize = _sectionCount
-			GlobalSettings.RightMarginValue = _rowCount
+			GlobalSettings.ValueFontSize = _savedValueFontSize
+			GlobalSettings.RightMarginValue = _savedRightMarginValue
 			AutoReportModule.RestoreOutputView(True)
 			Cursor.Current = Cursors.Default
 			Exit Sub
@@ -227,8 +227,8 @@ ErrorHandler:
 			Resume ExitProc
 ' Input and analysis errors show FormError as a fatal message after restoring the saved globals.
 ErrorFin:
-			GlobalSettings.ValueFontSize = _sectionCount
-			GlobalSettings.RightMarginValue = _rowCount
+			GlobalSettings.ValueFontSize = _savedValueFontSize
+			GlobalSettings.RightMarginValue = _savedRightMarginValue
 			Cursor.Current = Cursors.Default
 			SeriesModule.ShowFatalMessage(_crossTab.FormError)
 

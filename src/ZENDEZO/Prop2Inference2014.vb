@@ -36,8 +36,8 @@ Partial Public NotInheritable Class Prop2Inference2014
     ''' Upper bound 1 gives two section lists from the start.
     ''' </summary>
     Private _sectionLists() As SectionListType = New SectionListType(1) {}
-    Private _sectionCount As Integer
-    Private _rowCount As Integer
+    Private _savedValueFontSize As Integer
+    Private _savedRightMarginValue As Integer
 
     Private _scaleFactor As Double
 

@@ -31,8 +31,8 @@ Partial Public NotInheritable Class Props2corr2014
     ''' No bound is given, so this stays Nothing until assigned, and indexing it before then throws.
     ''' </summary>
     Private _sectionIndexes As Integer()
-    Private _pageWidth As Integer
-    Private _pageHeight As Integer
+    Private _savedValueFontSize As Integer
+    Private _savedRightMarginValue As Integer
     Private _marginSize As Double
     Private _sectionInfo As AxisInfo
     Private _columnTitles(4) As String

@@ -28,8 +28,8 @@ Partial Public NotInheritable Class Props2corr2014
         ' Upper bound HypoCount gives 201 slots, indices 0 to 200.
         _options.HypoTable = New AnalysisModels.HypoType(_options.HypoCount) {}
 
-        _pageWidth = GlobalSettings.ValueFontSize
-        _pageHeight = GlobalSettings.RightMarginValue
+        _savedValueFontSize = GlobalSettings.ValueFontSize
+        _savedRightMarginValue = GlobalSettings.RightMarginValue
 
         ' Errors raised above this line are not caught by this handler.
         On Error GoTo ErrorHandler
@@ -204,8 +204,8 @@ Partial Public NotInheritable Class Props2corr2014
         If _crossTab.ErrorFlag Then GoTo Finished
         Call AutoReportModule.ReadSectionList(0, _sectionCount, _sectionLists, _labelNames)
         _panelForm.BuildProcSettingsReport(1, _header)
-        GlobalSettings.ValueFontSize = _pageWidth
-        GlobalSettings.RightMarginValue = _pageHeight
+        GlobalSettings.ValueFontSize = _savedValueFontSize
+        GlobalSettings.RightMarginValue = _savedRightMarginValue
 ' The ErrorHandler path resumes here to restore the output view. The Finished path shows FormError
 ' and ends without calling RestoreOutputView.
 NormalEnd:
@@ -214,14 +214,14 @@ NormalEnd:
         Exit Sub
 ErrorHandler:
         Cursor.Current = Cursors.Default
-        GlobalSettings.ValueFontSize = _pageWidth
-        GlobalSettings.RightMarginValue = _pageHeight
+        GlobalSettings.ValueFontSize = _savedValueFontSize
+        GlobalSettings.RightMarginValue = _savedRightMarginValue
         Call SeriesModule.ShowErrorMessage()
         Resume NormalEnd
 Finished:
         Cursor.Current = Cursors.Default
-        GlobalSettings.ValueFontSize = _pageWidth
-        GlobalSettings.RightMarginValue = _pageHeight
+        GlobalSettings.ValueFontSize = _savedValueFontSize
+        GlobalSettings.RightMarginValue = _savedRightMarginValue
         Call SeriesModule.ShowFatalMessage(_crossTab.FormError)
     End Sub
 
