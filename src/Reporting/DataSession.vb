@@ -84,6 +84,7 @@ Friend NotInheritable Class DataSession
 						Case PathHelper.OpenMode.binary_read
 							bfs = New FileStream(data_file_name, FileMode.Open, FileAccess.Read)
 							objStream = New Runtime.Serialization.Formatters.Binary.BinaryFormatter
+							objStream.Binder = New SubjectRecordBinder
 					End Select
 					IsOpen = True
 				End If
@@ -662,5 +663,21 @@ Friend NotInheritable Class DataSession
             End Try
         End If
     End Sub
+
+	''<summary>
+	''objective: Lets a binary read create only what WriteObject writes: the mixed model's subject
+	''records, their row records and arrays of these and of numbers; anything else stops the read
+	''</summary>
+	Private NotInheritable Class SubjectRecordBinder
+		Inherits Runtime.Serialization.SerializationBinder
+		Public Overrides Function BindToType(ByVal assemblyName As String, ByVal typeName As String) As Type
+			For Each written As Type In New Type() {GetType(MixedModelData.MxM_SDataType), GetType(MixedModelData.MxM_ZiRowType), GetType(MixedModelData.MxM_ZrType), GetType(Integer), GetType(Double)}
+				If New Reflection.AssemblyName(assemblyName).Name = written.Assembly.GetName().Name AndAlso typeName.TrimEnd("["c, ","c, "]"c) = written.FullName Then
+					Return written.Assembly.GetType(typeName)
+				End If
+			Next
+			Throw New Runtime.Serialization.SerializationException(typeName)
+		End Function
+	End Class
 End Class
 End Namespace
