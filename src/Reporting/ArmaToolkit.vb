@@ -27,8 +27,8 @@ Module ArmaToolkit
 		Next
 		residuals(t - arOrder) = residual
 	Next
-	' Only this branch writes noiseVariance, which takes the innovation variance of the long
-	' autoregression.
+	' noiseVariance takes the innovation variance of the long autoregression on the residuals,
+	' or without a moving-average part that of the autoregression itself.
 	If maOrder > 0 Then
 		residualCount = seriesLength - arOrder
 		longOrder = 4 * maOrder
@@ -36,6 +36,8 @@ Module ArmaToolkit
 		If filterStatus <> 0 Then
 			errorCode = 5
 		End If
+	Else
+		noiseVariance = innovationVariance
 	End If
 End Sub
 Sub FilterResiduals(ByRef residuals() As Double, ByRef series() As Double, ByRef backcast() As Double, ByRef arCoefficients() As Double, ByRef maCoefficients() As Double, ByRef offset As Integer, ByRef count As Integer, ByRef length As Integer, ByRef backcastCount As Integer, ByRef arOrder As Integer, ByRef maOrder As Integer, ByRef sumOfSquares As Double)

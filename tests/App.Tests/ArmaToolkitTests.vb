@@ -88,4 +88,19 @@ Public Class ArmaToolkitTests
         Assert.Contains("0.9677573", report)
     End Sub
 
+    <Fact>
+    Public Sub PureAutoregressionGivesItsInnovationVarianceAsTheNoiseVariance()
+        ' AR(1) without a moving-average part on 1, 2, 3, 4: the Burg step gives the reflection
+        ' -2 (1*2 + 2*3 + 3*4) / (2 * 30 - 1 - 16) = -40 / 43, and the variance 30 / 4 shrinks by
+        ' 1 - (40 / 43)^2.
+        Dim series() As Double = {0, 1, 2, 3, 4}
+        Dim noiseVariance As Double = -1
+        Dim arCoefficients(1), maCoefficients(0) As Double
+        Dim errorCode As Integer = -1
+        ArmaToolkit.FitArModel(4, 1, 0, 0, series, noiseVariance, arCoefficients, maCoefficients, errorCode)
+        Assert.Equal(0, errorCode)
+        Assert.Equal(-40.0 / 43.0, arCoefficients(1), 12)
+        Assert.Equal(7.5 * (1 - (40.0 / 43.0) ^ 2), noiseVariance, 12)
+    End Sub
+
 End Class
