@@ -308,7 +308,7 @@ Partial Module AutoReportModule
         Dim column As Integer
         Dim count As Integer = SeriesModule.SplitByAnyChar(wstArray, StringTable.ReadString(244243), wstArrayCop)
         column = contentsLength
-        If count >= 1 Then
+        If count >= 2 Then
             Dim wstParts(0) As String
             Dim partCount As Integer = SeriesModule.SplitByAnyChar(wstArrayCop(2), StringTable.ReadString(37484), wstParts)
             ' A single number n is a width counted from contentsLength. Example: column 3 with 2

@@ -148,4 +148,17 @@ Public Class ReportWindowTests
         raise("OnMouseDown")
     End Sub
 
+    ''' <summary>
+    ''' A spanned title's tag that holds no column part (it splits into one part at the tag
+    ''' separator) leaves the span that the caller passed.
+    ''' </summary>
+    <Fact>
+    Public Sub SpanTagWithoutItsColumnPartLeavesTheSpan()
+        Dim first As Integer = 2
+        Dim last As Integer = 4
+        AutoReportModule.ParseColumnSpan("3", 2, first, last, 10)
+        Assert.Equal(2, first)
+        Assert.Equal(4, last)
+    End Sub
+
 End Class
