@@ -1302,7 +1302,7 @@ Module ChartHelpers
             clb.SetItemChecked(y - 1, CheckedFlags(Rank(y)) = 1)
             MaxWidth = CInt(SpecialFunctions.Add(MaxWidth, g.MeasureString(Items(Rank(y)), clb.Font).Width + ImageFactory.GetScaled(19)))
         Next y
-        nCols = CInt(Math.Floor(clb.Width / MaxWidth))
+        nCols = CInt(Math.Max(1, Math.Floor(clb.Width / MaxWidth)))
         Select Case nCols
             Case 1
                 ' The column width is the list width split evenly, less a few scaled pixels. For a
