@@ -112,7 +112,7 @@ Module BoundsCalculator
 
 			Y1 = Tpar.Difference - Z1
 			Y2 = Tpar.Difference + Zsq
-			If (Y1 < -1) Then Y1 = 1
+			If (Y1 < -1) Then Y1 = -1
 			If (Y2 > 1) Then Y2 = 1
 			CI.Lower = Y1
 			CI.Upper = Y2

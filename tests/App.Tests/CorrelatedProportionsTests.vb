@@ -78,4 +78,18 @@ Public Class CorrelatedProportionsTests
         Return GlobalSettings.LastOutputForm.TextControl1.Text
     End Function
 
+    <Fact>
+    Public Sub HybridScoreLimitsOfTheDifferenceStayWithinMinusOneAndOne()
+        ' All 20 pairs in the second row's first cell: the first proportion is 0, the second 1 and
+        ' the difference -1. The hybrid score interval (method 1, as RunFullAnalysis asks for it at
+        ' z = 1.96) has the lower limit -1, which rounding can put a hair below -1; it stays -1.
+        Dim table As New Calculation.Cursor2
+        table.CellC = 20
+        Dim limits As EstimateTypes.ConLimType
+        BoundsCalculator.ComputeLimits(1, table, 1.96, limits)
+        Assert.Equal(-1.0, limits.Value, 12)
+        Assert.Equal(-1.0, limits.Lower, 12)
+        Assert.True(limits.Lower <= limits.Upper)
+    End Sub
+
 End Class
