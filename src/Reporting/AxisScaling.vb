@@ -2602,7 +2602,7 @@ Module AxisScaling
     Public Sub FillMarker(ByRef first As Integer, ByRef second As Integer, ByRef third As Integer, ByRef fourth As Integer)
     End Sub
     Public Sub FillDefaultRectangle(ByRef canvas As Graphics, ByRef x As Integer, ByRef y As Integer, ByRef width As Integer, ByRef height As Integer, ByRef first As Integer, ByRef second As Integer)
-        Dim fillBrush As System.Drawing.Brush
+        Dim fillBrush As System.Drawing.Brush = System.Drawing.Brushes.Black
         canvas.FillRectangle(fillBrush, CSng(x), CSng(y), CSng(width), CSng(height))
     End Sub
     Public Sub ResetRectArgs(ByRef first As Integer, ByRef second As Integer, ByRef third As Integer, ByRef fourth As Integer, ByRef fifth As Integer, ByRef sixth As Integer, ByRef seventh As Integer)
