@@ -188,14 +188,15 @@ Partial Friend NotInheritable Class FactorReportBuilder
 
 		ReDim wi(noOfPoints), ThetaM(noOfPoints)
 
-		' With one study its limits are copied unchanged; with none, Gem is left untouched. In
-		' both cases GemK and Z are not set.
+		' With one study its limits are copied unchanged into both Gem and GemK; with none, both
+		' are left untouched. In both cases Z is not set.
 		If noOfPoints <= 1 Then
 			If noOfPoints = 1 Then
 				Gem.SE = Gr(1).SE
 				Gem.Value = Gr(1).Value
 				Gem.Lower = Gr(1).Lower
 				Gem.Upper = Gr(1).Upper
+				GemK = Gem
 			End If
 
 			Exit Sub

@@ -89,9 +89,12 @@ Public Class MetaAnalysisTests
     Public Sub StandardizedMeansStudyTableEndsEachGroupWithItsPooledRow()
         ' Studies 1 and 2 in group 1, study 3 in group 2: group 1's pooled g is (0.4900662 /
         ' 0.1033301 + 0.1974026 / 0.0670143) / (1 / 0.1033301 + 1 / 0.0670143) = 0.3125378,
-        ' written in its summary row after study 2's row.
+        ' written in its summary row after study 2's row. Group 2's summary line gives its
+        ' random-effects estimate, which for a single study is that study's own g, 0.3280977, not
+        ' group 1's; then its weight, 33.3695834 percent.
         Dim report As String = RunMeans(542, {1, 1, 2})
         Assert.Contains("0.258871050801339], 0.31253780090481", report)
+        Assert.Contains("], 0.3280977312390920000033.3695834353334]", report)
     End Sub
 
 End Class
