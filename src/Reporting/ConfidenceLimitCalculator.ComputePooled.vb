@@ -142,15 +142,16 @@ Namespace Reporting
         Private Sub ComputePooled(ByRef zValue As Double, ByRef count As Integer, ByRef limits() As EstimateTypes.ConLimType, ByRef fixedEffect As EstimateTypes.ConLimType, ByRef randomEffect As EstimateTypes.ConLimType, ByRef fixedWeights() As Double, ByRef randomWeights() As Double, ByRef data As MetaDataModel.MemberData)
             ReDim fixedWeights(count)
             ReDim randomWeights(count)
-            ' With one study, the fixed effect is that study's own interval and the random effect
-            ' is not set. With none, neither is touched. The weight arrays are resized to count +
-            ' 1 in every case.
+            ' With one study, the fixed and the random effect are both that study's own interval.
+            ' With none, neither is touched. The weight arrays are resized to count + 1 in every
+            ' case.
             If count <= 1 Then
                 If count = 1 Then
                     fixedEffect.SE = limits(1).SE
                     fixedEffect.Value = limits(1).Value
                     fixedEffect.Lower = limits(1).Lower
                     fixedEffect.Upper = limits(1).Upper
+                    randomEffect = fixedEffect
                     Exit Sub
                 End If
             Else

@@ -68,8 +68,11 @@ Public Class MetaAnalysisTests
     Public Sub MeansStudyTableEndsEachGroupWithItsPooledRow()
         ' Studies 1 and 2 in group 1, study 3 in group 2: group 1's pooled difference is (2 *
         ' 0.625 + 1 * 0.6) / 1.225 = 1.5102041, written in its summary row after the two studies.
+        ' Group 2's summary line gives its random-effects difference, which for a single study is
+        ' that study's own 1, not group 1's; then its weight, 53.1349628 percent.
         Dim report As String = RunMeans(541, {1, 1, 2})
         Assert.Contains("230125301156010], 1.510204081632650000], ", report)
+        Assert.Contains("], 10000053.134962805526]", report)
     End Sub
 
     <Fact>
