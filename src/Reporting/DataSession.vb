@@ -671,8 +671,9 @@ Friend NotInheritable Class DataSession
 	Private NotInheritable Class SubjectRecordBinder
 		Inherits Runtime.Serialization.SerializationBinder
 		Public Overrides Function BindToType(ByVal assemblyName As String, ByVal typeName As String) As Type
+			Dim assemblyShortName As String = New Reflection.AssemblyName(assemblyName).Name
 			For Each written As Type In New Type() {GetType(MixedModelData.MxM_SDataType), GetType(MixedModelData.MxM_ZiRowType), GetType(MixedModelData.MxM_ZrType), GetType(Integer), GetType(Double)}
-				If New Reflection.AssemblyName(assemblyName).Name = written.Assembly.GetName().Name AndAlso typeName.TrimEnd("["c, ","c, "]"c) = written.FullName Then
+				If assemblyShortName = written.Assembly.GetName().Name AndAlso typeName.TrimEnd("["c, ","c, "]"c) = written.FullName Then
 					Return written.Assembly.GetType(typeName)
 				End If
 			Next
