@@ -160,6 +160,29 @@ Partial Friend NotInheritable Class PanelReportWriter
                         ' Priority 4 appends seven columns, while the other kinds append six.
                         AutoReportModule.AppendValues(_rowValues(1), _rowCount, _rowValues(2), _rowCount, _rowValues(3), _rowCount, _rowValues(4), _rowCount, _rowValues(5), _rowCount, _rowValues(6), _rowCount, _rowValues(7), _rowCount, HeaderInfo, "", 0)
                     End If
+                Case 5
+                    ' Only rows whose weight is at or below WCut are listed, whatever AllRows is.
+                    If PrimarySeries.Weight <= _model.Rob.WCut Then
+                        NOK = NOK + 1
+                        If NOK > Max Then Exit For
+                        If PassCounter = 0 Then
+                            AutoReportModule.SetReportTitleOnly(StringTable.ReadString(889714), 0, HeaderInfo)
+                            AutoReportModule.Invoke("", 0, "", 0, "", 0, "", 0, StringTable.ReadString(102285), 0, "", 0, HeaderInfo)
+                            AutoReportModule.Invoke("", 0, StringTable.ReadString(982811) & _model.Mdl.VLab(_model.YPos), 0, "", 0, "", 0, StringTable.ReadString(830375), 0, StringTable.ReadString(1211438), 0, HeaderInfo)
+                            AutoReportModule.Invoke(StringTable.ReadString(525881), 0, StringTable.ReadString(830486), 0, StringTable.ReadString(567592), 0, StringTable.ReadString(58383), 0, StringTable.ReadString(294830), 0, StringTable.ReadString(835205), 0, HeaderInfo)
+                        End If
+                        PassCounter = PassCounter + 1
+                        _rowValues(1) = Math.Abs(Count)
+                        _rowValues(2) = ListSamples.FormatNumberValue(PrimarySeries.Actual, _model.Fmt(14))
+                        _rowValues(3) = ListSamples.FormatNumberValue(PrimarySeries.ObservationData.Predicted, _model.Fmt(14))
+                        _rowValues(4) = ListSamples.FormatNumberValue(PrimarySeries.ObservationData.Residual, _model.Fmt(14))
+                        _rowValues(6) = ListSamples.FormatNumberValue(PrimarySeries.Weight, _model.Fmt(8))
+                        If Math.Abs(PrimarySeries.Actual) > GlobalSettings.ChartScale And PrimarySeries.Actual <> -1.7E+308 And PrimarySeries.ObservationData.Residual <> -1.7E+308 Then
+                            _rowValues(5) = Math.Abs(PrimarySeries.ObservationData.Residual / PrimarySeries.Actual) * 100
+                            _rowValues(5) = ListSamples.FormatNumberValue(_rowValues(5), _model.Fmt(7))
+                        End If
+                        AutoReportModule.AppendValues(_rowValues(1), _rowCount, _rowValues(2), _rowCount, _rowValues(3), _rowCount, _rowValues(4), _rowCount, _rowValues(5), _rowCount, _rowValues(6), _rowCount, HeaderInfo, "", 0)
+                    End If
             End Select
         Next Mode
         ' Layout is applied after the loop, including when the cap ends it early, but not when the
