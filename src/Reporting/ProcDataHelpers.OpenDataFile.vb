@@ -229,12 +229,14 @@ Namespace Reporting
 
 			info.NeedsEncoding = False
 
-			Select Case extension
+			' extension holds the upper-cased piece after the last separator; the labels below are
+			' lower case and start with the dot.
+			Select Case "." & LCase(extension)
 				Case Is = ".es" : info.Type = Values._FileList.RENLEVO_8
 
-				Case Is = ".S0" : info.Type = Values._FileList.RENLEVO_S0
+				Case Is = ".s0" : info.Type = Values._FileList.RENLEVO_S0
 
-				Case Is = ".S0z" : info.Type = Values._FileList.RENLEVO_S0z
+				Case Is = ".s0z" : info.Type = Values._FileList.RENLEVO_S0z
 
 				Case Is = ".mdb", ".accdb" : info.Type = Values._FileList.Access : info.HasTables = True
 
@@ -255,7 +257,7 @@ Namespace Reporting
 						info.Type = Values._FileList.Gauss
 						info.Extension = StringTable.ReadString(1441219)
 						info.NeedsEncoding = True
-					ElseIf InStr(PIN_CaseVariable, ".ssd") Then
+					ElseIf InStr(PIN_CaseVariable, ".SSD") Then
 						info.Type = Values._FileList.SPLUS
 						info.Extension = ".ssd"
 						info.NeedsEncoding = True
