@@ -2161,7 +2161,7 @@ Namespace Reporting
 
                                                 For k = 1 To Curves.Runs(PL.ConnLine.ID).Entries(Grp).LineCount
                                                     With Curves.Runs(PL.ConnLine.ID).Entries(Grp)
-                                                        If .LineEnds(k) = Subj Then
+                                                        If .LineEnds(k) = Subjects(Subj) Then
                                                             NumDum += 1
                                                             XDum(NumDum) = .LineBaselines(k)
                                                             YDum(NumDum) = .GlyphAdvances(k)
@@ -2201,7 +2201,7 @@ Namespace Reporting
 
                                                 For k = 1 To Curves.Runs(PL.ConnLine.ID).Entries(Grp).LineCount
                                                     With Curves.Runs(PL.ConnLine.ID).Entries(Grp)
-                                                        If .LineEnds(k) = Subj Then
+                                                        If .LineEnds(k) = Subjects(Subj) Then
                                                             NumDum += 1
                                                             XDum(NumDum) = .LineBaselines(k)
                                                             YDum(NumDum) = .GlyphAdvances(k)
