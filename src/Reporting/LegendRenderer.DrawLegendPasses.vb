@@ -547,6 +547,10 @@ Namespace Reporting
                                           groupBoxHeight = SpecialFunctions.Add(textHeight, .LineWidth * widthFactor) 'later new linewidth style different from linewidth in table
                                     End Select
 
+                                    'is it needed to redimension Legend Entry Structure (as for a label shown once)
+                                    If plot.Legend.Entry Is Nothing Then ReDim plot.Legend.Entry(10)
+                                    If plot.Legend.Entry.Count - 1 < plot.Legend.EntryId Then ReDim Preserve plot.Legend.Entry(plot.Legend.EntryId + 10)
+
                                     Select Case pass
                                        Case 1
                                           If (plot.Legend.TextLabels(labelIndex).ShowVertSpace <> 0) Then
@@ -896,6 +900,10 @@ Namespace Reporting
                                     ' symbol column reserves more width than the line alone.
                                     halfSymbolBox = CSng(symbolBoxHeight * 0.5) 'maximum and minimum symbol height within the group to be drawn with certain offset
                                     '----- end -------------------
+
+                                    'is it needed to redimension Legend Entry Structure (as for a label shown once)
+                                    If plot.Legend.Entry Is Nothing Then ReDim plot.Legend.Entry(10)
+                                    If plot.Legend.Entry.Count - 1 < plot.Legend.EntryId Then ReDim Preserve plot.Legend.Entry(plot.Legend.EntryId + 10)
 
                                     Select Case pass
                                        Case 1

@@ -37,4 +37,37 @@ Public Class PlotColourTests
         Assert.Equal(Color.FromArgb(255, 200, 56, 56).ToArgb(), violin.PTile.Seg(15).FillGroups.Group(1).Fill.SolidColor.ToArgb())
     End Sub
 
+    <Fact>
+    Public Sub ViolinLegendLabelShownByGroupsAheadOfAnyOtherEntryGetsItsEntries()
+        ProcedureRun.SetPlotDefaults()
+        Dim violin As LegendRenderer.ViolinPlotStructure
+        Try
+            violin.Initialize(ZENDEZO.Enums._FormType.ViolinPlotFrm2, ZENDEZO.Enums._ProcDataInputType.RawDataSubject)
+        Catch ex As ArgumentException
+        End Try
+        ' Two groups; the label of the line between the boxes (TLab 1, its line on by default) is
+        ' shown once per group, as a line or as a line with the group's symbol, with a vertical
+        ' space after the last group, and no legend entry has been laid out before it.
+        violin.PD.NumGroups = 2
+        With violin.Legend.TextLabels(1)
+            .Show = 1
+            .ShowByGroups = 1
+            .ShowVertSpace = 1
+            .VerticalSpace = 7
+        End With
+        For showSymbols As Integer = 0 To 1
+            violin.Legend.TextLabels(1).ShowSymbols = showSymbols
+            violin.Legend.Entry = Nothing
+            violin.Legend.EntryId = 0
+            ' The violin plot's first legend pass, as DrawViolinPlot runs it.
+            Using bmp As New Bitmap(200, 200), g As Graphics = Graphics.FromImage(bmp)
+                LegendLayout.LayoutLegendTitles(1, violin.Legend, g)
+                LegendRenderer.DrawLegend2(1, violin, g)
+            End Using
+            ' Pass 1 counts one entry per group and stores the space on the last group's entry.
+            Assert.Equal(2, violin.Legend.NumEntries)
+            Assert.Equal(7, violin.Legend.Entry(2).VerticalSpace)
+        Next
+    End Sub
+
 End Class
