@@ -11,8 +11,8 @@ Partial Module NumberParser2
         ReDim group.Colors(10)
         InitColorEntry(group.Colors(0))
         For index = 1 To 10
-            ' Every later slot starts from the same initialised entry 0.
-            group.Colors(index) = group.Colors(0)
+            ' Every later slot starts as a copy of the initialised entry 0, with arrays of its own.
+            group.Colors(index) = CType(group.Colors(0).Clone, Reporting2.ColorType)
         Next index
     End Sub
 ' Convert HSV values to RGB and store in the specified structure.

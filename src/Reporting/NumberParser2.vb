@@ -109,8 +109,8 @@ Partial Module NumberParser2
         ReDim spec.Palette(0).A(0 To 2)
         Dim Ind2 As Integer
         For Ind2 = 1 To 10
-            spec.UserColors(Ind2) = spec.UserColors(0) 'set the arrays equal based on 1st
-            spec.Palette(Ind2) = spec.Palette(0)
+            spec.UserColors(Ind2) = CType(spec.UserColors(0).Clone, Reporting2.ColorType) 'a copy of the 1st, with arrays of its own
+            spec.Palette(Ind2) = CType(spec.Palette(0).Clone, Reporting2.Color3Type)
         Next
     End Sub
 

@@ -70,4 +70,23 @@ Public Class PlotColourTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' The colour panel's eleven user colours (NumberParser2.InitColorTables) and a colour set's
+    ''' slots (ResetColorTables) start as copies of slot 0; a channel written in place into one of
+    ''' them, as ApplyInputValue writes a typed value, leaves the others at 0.
+    ''' </summary>
+    <Fact>
+    Public Sub ChannelOfOneColourEntryLeavesTheOthersAlone()
+        Dim spec As Reporting2.PlotSpec
+        NumberParser2.InitColorTables(spec)
+        spec.UserColors(3).C(0).A(1) = 200
+        Assert.Equal(0, spec.UserColors(0).C(0).A(1))
+        Assert.Equal(0, spec.UserColors(4).C(0).A(1))
+
+        Dim group As Reporting2.ColorGroup
+        NumberParser2.ResetColorTables(group)
+        group.Colors(2).C(1).A(0) = 90
+        Assert.Equal(0, group.Colors(5).C(1).A(0))
+    End Sub
+
 End Class
