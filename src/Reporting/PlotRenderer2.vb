@@ -406,12 +406,14 @@ Module PlotRenderer2
                     lines(1).Y0 = yLow
                     lines(1).X1 = xPix
                     lines(1).Y1 = yLow
+                    AxisScaling.ClearLineParams(hdc, lines(1).X0, lines(1).Y0, lines(1).X1, lines(1).Y1, lines(1).Pen2.Pen, lines(1).Pen2.Color)
                 End If
                 If highPos <= cluster.XStop Then
                     lines(1).X0 = xPix
                     lines(1).Y0 = yHigh
                     lines(1).X1 = xPixHigh
                     lines(1).Y1 = yHigh
+                    AxisScaling.ClearLineParams(hdc, lines(1).X0, lines(1).Y0, lines(1).X1, lines(1).Y1, lines(1).Pen2.Pen, lines(1).Pen2.Color)
                 End If
                 ' When one end lies outside the window, its vertical line is cut off at the axis
                 ' edge on that side.
@@ -429,6 +431,7 @@ Module PlotRenderer2
                 lines(1).Y0 = yLow
                 lines(1).X1 = xPix
                 lines(1).Y1 = yHigh
+                AxisScaling.ClearLineParams(hdc, lines(1).X0, lines(1).Y0, lines(1).X1, lines(1).Y1, lines(1).Pen2.Pen, lines(1).Pen2.Color)
             End If
         Next row
         ' lowPos and highPos still hold the last join, the root. A stub is drawn from the root out
@@ -442,6 +445,7 @@ Module PlotRenderer2
             lines(1).Y0 = yLow
             lines(1).X1 = xPixLow
             lines(1).Y1 = yLow
+            AxisScaling.ClearLineParams(hdc, lines(1).X0, lines(1).Y0, lines(1).X1, lines(1).Y1, lines(1).Pen2.Pen, lines(1).Pen2.Color)
         End If
         ChartHelpers.PollForCancel()
         For row = cluster.XStart To cluster.XStop
