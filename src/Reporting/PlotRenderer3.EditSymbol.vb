@@ -53,9 +53,9 @@ Partial Module PlotRenderer3
             .GetSpinTransparency().Value = Value
             .GetSpinTransparency().Tag = TagValue
             Dim Result As DialogResult = .ShowDialog()
-            ' When _isOkClosed is False the form's values are copied back and Cancelled is False;
-            ' otherwise the saved values are restored and Cancelled is True.
-            If Not ._isOkClosed Then
+            ' When _isOkClosed is True the form's values are copied back and Cancelled is False;
+            ' otherwise (the form's Close button) the saved values are restored and Cancelled is True.
+            If ._isOkClosed Then
                 Cancelled = False
                 Mode = ._mode
                 SelectedIndex = ._selectedIndex
