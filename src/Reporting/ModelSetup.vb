@@ -1204,6 +1204,10 @@ Module ModelSetup
                 betas(6) = 3 / xRange
                 CopyStartValues(group, betas)
                 For k = 1 To group.NumParms
+                    ' Each parameter takes its own slot, found by name as BindParameters finds it.
+                    For boundIndex = 1 To 10
+                        If fit.Bound(boundIndex).Parm = group.BName(k) Then Exit For
+                    Next boundIndex
                     With fit.Bound(boundIndex)
                         If .Lower = -.Upper Then .Lower = 0
                         group.LBnd(k) = .Lower

@@ -159,4 +159,35 @@ Public Class CurveFitTests
         Return panel
     End Function
 
+    <Fact>
+    Public Sub SixParameterModelKeepsEachParametersBounds()
+        ' Model 39's six parameters A to F, each with its own slot: A keeps 1 to 2, B's
+        ' symmetric -5 to 5 starts at 0, and F keeps 6 to 7 with its start 6.5 flagged (two
+        ' data points, (0, 0) and (1, 0)).
+        Dim fit As RegressionModule.CFitType
+        fit.MaxBetas = 10
+        fit.FPT.ModelType = 39
+        ReDim fit.Bound(10)
+        For slot As Integer = 1 To 6
+            fit.Bound(slot).Parm = Chr(slot + 64)
+            fit.Bound(slot).Lower = slot
+            fit.Bound(slot).Upper = slot + 1
+        Next
+        fit.Bound(2).Lower = -5
+        fit.Bound(2).Upper = 5
+        fit.Bound(6).Start = 6.5
+        fit.Bound(6).StartFlag = 1
+        Dim group As RegressionModule.CFGroupType
+        group.NumObs = 2
+        ReDim group.D(2)
+        group.D(2).XTran = 1
+
+        ModelSetup.PrepareFitGroup(fit, group)
+
+        Assert.Equal({1.0, 2.0}, {group.LBnd(1), group.UBnd(1)})
+        Assert.Equal({0.0, 5.0}, {group.LBnd(2), group.UBnd(2)})
+        Assert.Equal({6.0, 7.0}, {group.LBnd(6), group.UBnd(6)})
+        Assert.Equal(0, group.SVFlag(1))
+    End Sub
+
 End Class
