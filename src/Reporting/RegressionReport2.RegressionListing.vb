@@ -290,7 +290,7 @@ Partial Friend NotInheritable Class RegressionReport2
 								' The leverage cutoff is 4 / N, so N = 40 gives 0.1. The N > 1
 								' check keeps the division away from N = 0 and from a cutoff of 4
 								' or more.
-								If Abs(_rowData.IntervalLevel) > (4 / _regression.SampleCount) And _rowData.IntervalLevel > -1.7e+308 Then _dfValues(4) = StringTable.ReadString(975553) & (_dfValues(4))
+								If Abs(_rowData.IntervalLevel) > (4 / _regression.SampleCount) And _rowData.IntervalLevel > -1.7e+308 Then _dfValues(5) = StringTable.ReadString(975553) & (_dfValues(5))
 							End If
 							_dfValues(6) = ListSamples.FormatNumberValue(_rowData.LowerBound, _regression.FormatStandardDeviation)
 							' Cook's D is flagged here only above 1, not at 0.5 as in cases 5, 7
