@@ -126,8 +126,9 @@ Partial Friend NotInheritable Class RegressionReport6
 				End If
 
 			ElseIf _model.DfBetasFlag = 1 Then
-				For _blockIndex = 1 To _model.NAX1
+				For _blockIndex = 0 To _model.NAX
 					_rowIndex = _model.Indices(_blockIndex)
+					If _rowIndex = 0 Then _rowIndex = _model.NAX1
 					_gridValues(_decimalPlaces, _rowIndex) = -1.7E+308
 				Next
 			End If
