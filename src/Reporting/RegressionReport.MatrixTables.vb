@@ -169,11 +169,11 @@ Partial Friend NotInheritable Class RegressionReport
             _maxRange = 0
             For _columnIndex = 1 To _matrixSize
                 If _analysisMode = 1 Then
-                    If _results.Mat.CorrEv(_rank) > 0 Then
+                    If _results.Mat.CorrEv(_columnIndex) > 0 Then
                         _maxRange = _maxRange + Math.Pow(_results.Mat.CorrEvC(_rank, _columnIndex), 2) / _results.Mat.CorrEv(_columnIndex)
                     End If
                 Else
-                    If _results.Mat.CrossProductEigenvalues(_rank) > 0 Then
+                    If _results.Mat.CrossProductEigenvalues(_columnIndex) > 0 Then
                         _maxRange = _maxRange + Math.Pow(_results.Mat.CrossProductEigenvectors(_rank, _columnIndex), 2) / _results.Mat.CrossProductEigenvalues(_columnIndex)
                     End If
                 End If

@@ -320,4 +320,46 @@ Public Class RegressionTests
         Assert.Equal(6.25, CurveFitting.ComputeLoessValue(loess, xs, ys), 9)
     End Sub
 
+    ''' <summary>
+    ''' The variance-proportion table of the multiple regressions (procedures 159, 373 and 158, the
+    ''' correlation eigen system, slot 227). A run hangs before the table under the blank string
+    ''' store (ModelFitting.ParseModelFormula replaces an empty separator), so the eigen system is
+    ''' made as ComputeEigenDecomposition makes it and the table is built as the run calls it.
+    ''' </summary>
+    <Theory>
+    <InlineData(GetType(RegressionReport), "_results", "_analysisMode", "FillMatrixTable", "_jacobian")>
+    Public Sub CollinearPredictorsSplitTheirVarianceOverThePositiveEigenvalues(ByVal report As Type, ByVal modelField As String, ByVal modeField As String, ByVal build As String, ByVal tableField As String)
+        ' X1 = 0.6 X2 + 0.8 X3 with X2 and X3 uncorrelated: the correlations 0.6, 0.8 and 0 give
+        ' the eigenvalues 2, 1 and 0, the last one computed a hair below zero. Leaving it out, X1's
+        ' terms v^2 / ev are 0.5 / 2 and 0, so 100% and 0%; X2's 0.18 / 2 and 0.64 / 1, so
+        ' 12.33% and 87.67%; X3's 0.32 / 2 and 0.36 / 1, so 30.77% and 69.23%.
+        ProcedureRun.StartWithEmptySheet()
+        ProcedureRun.OpenReportWindows()
+        Dim model As PlotStructures.MRType
+        model.NAX = 3
+        model.NAX1 = 4
+        model.Indices = {0, 1, 2, 3, 4}
+        model.Mdl.XLab1 = {"", "X1", "X2", "X3", ""}
+        model.Mdl.XLab2 = {"", "X1", "X2", "X3", ""}
+        model.Fmt = New String(23) {}
+        Dim corr(,) As Double = {{0, 0, 0, 0}, {0, 1, 0.6, 0.8}, {0, 0.6, 1, 0}, {0, 0.8, 0, 1}}
+        MatrixPrintHelpers.EigenDecomposition(3, 1, corr, model.Mat.CorrEv, model.Mat.CorrEvC)
+        Assert.True(model.Mat.CorrEv(3) <= 0)
+
+        Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+        Dim newProc As Object = Activator.CreateInstance(report, True)
+        report.GetField("_panel", flags).SetValue(newProc, ProcedureRun.NewPanel(0))
+        report.GetField(modelField, flags).SetValue(newProc, model)
+        report.GetField(modeField, flags).SetValue(newProc, 1)
+        report.GetMethod(build, flags).Invoke(newProc, Nothing)
+
+        ' Row j is eigenvalue j; variable k's share stands in column k + 1.
+        Dim table(,) As Double = CType(report.GetField(tableField, flags).GetValue(newProc), Double(,))
+        Assert.Equal(100.0, table(1, 2), 6)
+        Assert.Equal(12.328767, table(1, 3), 5)
+        Assert.Equal(87.671233, table(2, 3), 5)
+        Assert.Equal(30.769231, table(1, 4), 5)
+        Assert.Equal(69.230769, table(2, 4), 5)
+    End Sub
+
 End Class
