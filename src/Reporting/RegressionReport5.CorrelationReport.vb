@@ -167,9 +167,9 @@ Partial Friend NotInheritable Class RegressionReport5
 			_decompositionTotal = 0
 			For _eigenIndex = 1 To RowCount
 				If LayoutMode = 1 Then
-					' A term is added only when this coefficient's own eigenvalue is positive.
-					' Otherwise the sum stays 0 and the whole column is written as zeros below.
-					If _model.Mat.CorrEv(_cutoffIndex) > 0 Then
+					' A term is added only when its eigenvalue is positive. If none is, the sum
+					' stays 0 and the whole column is written as zeros below.
+					If _model.Mat.CorrEv(_eigenIndex) > 0 Then
 						' The share for coefficient k from eigenvalue j is v(k,j)^2/λj divided by
 						' the sum of that term over all j. For example, with eigenvalues 2 and 0.5
 						' and v^2 of 0.5 each, the terms are 0.25 and 1, the sum is 1.25, and the
@@ -177,7 +177,7 @@ Partial Friend NotInheritable Class RegressionReport5
 						_decompositionTotal = _decompositionTotal + ((_model.Mat.CorrEvC(_cutoffIndex, _eigenIndex) ^ 2) / _model.Mat.CorrEv(_eigenIndex))
 					End If
 				Else
-					If _model.Mat.CrossProductEigenvalues(_cutoffIndex) > 0 Then
+					If _model.Mat.CrossProductEigenvalues(_eigenIndex) > 0 Then
 						_decompositionTotal = _decompositionTotal + ((_model.Mat.CrossProductEigenvectors(_cutoffIndex, _eigenIndex) ^ 2) / _model.Mat.CrossProductEigenvalues(_eigenIndex))
 					End If
 				End If
