@@ -163,11 +163,11 @@ Friend NotInheritable Partial Class RegressionReport6
             _azimuth = 0.0#
             For _currentRow = 1 To _lastRow
                If _reportMode = 1 Then
-                  If _model.Mat.CorrEv(_factorIndex) > 0.0# Then
+                  If _model.Mat.CorrEv(_currentRow) > 0.0# Then
                      _azimuth += _model.Mat.CorrEvC(_factorIndex, _currentRow) ^ 2 / _model.Mat.CorrEv(_currentRow)
                   End If
                Else
-                  If _model.Mat.CrossProductEigenvalues(_factorIndex) > 0.0# Then
+                  If _model.Mat.CrossProductEigenvalues(_currentRow) > 0.0# Then
                      _azimuth += _model.Mat.CrossProductEigenvectors(_factorIndex, _currentRow) ^ 2 / _model.Mat.CrossProductEigenvalues(_currentRow)
                   End If
                End If

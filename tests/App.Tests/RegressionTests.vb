@@ -329,6 +329,7 @@ Public Class RegressionTests
     <Theory>
     <InlineData(GetType(RegressionReport), "_results", "_analysisMode", "FillMatrixTable", "_jacobian")>
     <InlineData(GetType(RegressionReport5), "_model", "LayoutMode", "BuildPageTable", "ResultMatrix")>
+    <InlineData(GetType(RegressionReport6), "_model", "_reportMode", "BuildEigenTable", "_covariance")>
     Public Sub CollinearPredictorsSplitTheirVarianceOverThePositiveEigenvalues(ByVal report As Type, ByVal modelField As String, ByVal modeField As String, ByVal build As String, ByVal tableField As String)
         ' X1 = 0.6 X2 + 0.8 X3 with X2 and X3 uncorrelated: the correlations 0.6, 0.8 and 0 give
         ' the eigenvalues 2, 1 and 0, the last one computed a hair below zero. Leaving it out, X1's
