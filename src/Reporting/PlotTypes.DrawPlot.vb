@@ -1348,7 +1348,7 @@ Namespace Reporting
                                             ReDim subjectX(subjectTotal) : ReDim subjectY(subjectTotal)
                                             For j As Integer = 1 To curves.Runs(plot.ConnLine.ID).Entries(k).LineCount
                                                 With curves.Runs(plot.ConnLine.ID).Entries(k)
-                                                    If .LineEnds(j) = subject Then
+                                                    If .LineEnds(j) = subjectIds(subject) Then
                                                         subjectPoints += 1 : subjectX(subjectPoints) = .LineBaselines(j) : subjectY(subjectPoints) = .GlyphAdvances(j)
                                                     End If
                                                 End With
@@ -1375,7 +1375,7 @@ Namespace Reporting
                                             ReDim subjectX(subjectTotal) : ReDim subjectY(subjectTotal)
                                             For j As Integer = 1 To curves.Runs(plot.ConnLine.ID).Entries(k).LineCount
                                                 With curves.Runs(plot.ConnLine.ID).Entries(k)
-                                                    If .LineEnds(j) = subject Then
+                                                    If .LineEnds(j) = subjectIds(subject) Then
                                                         subjectPoints += 1 : subjectX(subjectPoints) = .LineBaselines(j) : subjectY(subjectPoints) = .GlyphAdvances(j)
                                                     End If
                                                 End With
