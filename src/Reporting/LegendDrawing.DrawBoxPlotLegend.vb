@@ -650,6 +650,10 @@ Partial Module LegendDrawing
 
                                         End Select
 
+                                        ' Entry is allocated and grown here too, as for a label shown once.
+                                        If BPStruct.Legend.Entry Is Nothing Then ReDim BPStruct.Legend.Entry(10)
+                                        If BPStruct.Legend.Entry.Count - 1 < BPStruct.Legend.EntryId Then ReDim Preserve BPStruct.Legend.Entry(BPStruct.Legend.EntryId + 10)
+
                                         Select Case Stage
 
                                             Case 1
@@ -1071,6 +1075,10 @@ Partial Module LegendDrawing
                                         ' this is 14, which stage 2 adds to the line length to get
                                         ' the symbol column width.
                                         Dim diameter As Single = CSng(SpacingHeight * 0.5)
+
+                                        ' Entry is allocated and grown here too, as for a label shown once.
+                                        If BPStruct.Legend.Entry Is Nothing Then ReDim BPStruct.Legend.Entry(10)
+                                        If BPStruct.Legend.Entry.Count - 1 < BPStruct.Legend.EntryId Then ReDim Preserve BPStruct.Legend.Entry(BPStruct.Legend.EntryId + 10)
 
                                         Select Case Stage
 

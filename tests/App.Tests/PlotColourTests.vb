@@ -70,6 +70,36 @@ Public Class PlotColourTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub BoxPlotLegendLabelShownByGroupsAheadOfAnyOtherEntryGetsItsEntries()
+        ProcedureRun.SetPlotDefaults()
+        Dim bp As LegendDrawing.BoxPlotStructure
+        Try
+            bp.Configure(ZENDEZO.Enums._FormType.BoxPlotFrm1, ZENDEZO.Enums._ProcDataInputType.RawDataSubject)
+        Catch ex As ArgumentException
+        End Try
+        ' The same label on the box plot (line between the boxes, TLab 1), laid out by the box
+        ' plot's first legend pass (DrawLegend's reference-label step) before any other entry.
+        bp.PlotData.NumGroups = 2
+        With bp.Legend.TextLabels(1)
+            .Show = 1
+            .ShowByGroups = 1
+            .ShowVertSpace = 1
+            .VerticalSpace = 7
+        End With
+        For showSymbols As Integer = 0 To 1
+            bp.Legend.TextLabels(1).ShowSymbols = showSymbols
+            bp.Legend.Entry = Nothing
+            bp.Legend.EntryId = 0
+            Using bmp As New Bitmap(200, 200), g As Graphics = Graphics.FromImage(bmp)
+                LegendLayout.LayoutLegendTitles(1, bp.Legend, g)
+                LegendDrawing.DrawBoxPlotLegend(1, bp, g)
+            End Using
+            Assert.Equal(2, bp.Legend.NumEntries)
+            Assert.Equal(7, bp.Legend.Entry(2).VerticalSpace)
+        Next
+    End Sub
+
     ''' <summary>
     ''' The colour panel's eleven user colours (NumberParser2.InitColorTables) and a colour set's
     ''' slots (ResetColorTables) start as copies of slot 0; a channel written in place into one of
