@@ -548,6 +548,10 @@ Namespace Reporting
                                                     VerticalIncrement = SpecialFunctions.Add(HeightText, .LineWidth * StartPos0)
                                             End Select
 
+                                            ' Entry is allocated and grown here too, as for a label shown as one line.
+                                            If (TemplateOption.Legend.Entry Is Nothing) Then ReDim TemplateOption.Legend.Entry(10)
+                                            If (TemplateOption.Legend.Entry.Count - 1 < TemplateOption.Legend.EntryId) Then ReDim Preserve TemplateOption.Legend.Entry(TemplateOption.Legend.EntryId + 10)
+
                                             'Setting the line length
                                             Select Case Pass
                                                 Case LegendLayoutPass.LegendDimensionPass
@@ -865,6 +869,10 @@ Namespace Reporting
                                             ' symbol height and widens the symbol column beyond
                                             ' the line length.
                                             StartPos0 = HeightSymbol * 0.5
+                                            ' Entry is allocated and grown here too, as for a label shown as one line.
+                                            If (TemplateOption.Legend.Entry Is Nothing) Then ReDim TemplateOption.Legend.Entry(10)
+                                            If (TemplateOption.Legend.Entry.Count - 1 < TemplateOption.Legend.EntryId) Then ReDim Preserve TemplateOption.Legend.Entry(TemplateOption.Legend.EntryId + 10)
+
                                             'Setting the line length
                                             Select Case Pass
                                                 Case LegendLayoutPass.LegendDimensionPass
