@@ -298,12 +298,12 @@ Partial Friend NotInheritable Class RegressionReport7
                     End If
                     If _currentRow.CenterValue <> -1.7E+308 Then
                         ' For N below 30 a DFFITS value is marked above 1. From N = 30 on, the
-                        ' limit is 2 / Sqrt(1 / N), for example 20 at N = 100. DFBETAS use the
+                        ' limit is 2 * Sqrt(1 / N), for example 0.2 at N = 100. DFBETAS use the
                         ' same rule below and in mode 7.
                         If _linReg.SampleCount < 30.0# Then
                             If System.Math.Abs(_currentRow.CenterValue) > 1.0# Then Results(3) = StringTable.ReadString(975553) & Results(3)
                         Else
-                            If System.Math.Abs(_currentRow.CenterValue) > 2.0# / Math.Sqrt(1.0# / _linReg.SampleCount) Then Results(3) = StringTable.ReadString(975553) & Results(3)
+                            If System.Math.Abs(_currentRow.CenterValue) > 2.0# * Math.Sqrt(1.0# / _linReg.SampleCount) Then Results(3) = StringTable.ReadString(975553) & Results(3)
                         End If
                     End If
                     If _currentRow.LowerBound <> -1.7E+308 Then
@@ -327,14 +327,14 @@ Partial Friend NotInheritable Class RegressionReport7
                             If _linReg.SampleCount < 30.0# Then
                                 If System.Math.Abs(_currentRow.IntervalValues(0)) > 1.0# Then Results(6) = StringTable.ReadString(975553) & Results(6)
                             Else
-                                If System.Math.Abs(_currentRow.IntervalValues(0)) > 2.0# / Math.Sqrt(1.0# / _linReg.SampleCount) Then Results(6) = StringTable.ReadString(975553) & Results(6)
+                                If System.Math.Abs(_currentRow.IntervalValues(0)) > 2.0# * Math.Sqrt(1.0# / _linReg.SampleCount) Then Results(6) = StringTable.ReadString(975553) & Results(6)
                             End If
                         End If
                         If _currentRow.IntervalValues(1) <> -1.7E+308 Then
                             If _linReg.SampleCount < 30.0# Then
                                 If System.Math.Abs(_currentRow.IntervalValues(1)) > 1.0# Then Results(7) = StringTable.ReadString(975553) & Results(7)
                             Else
-                                If System.Math.Abs(_currentRow.IntervalValues(1)) > 2.0# / Math.Sqrt(1.0# / _linReg.SampleCount) Then Results(7) = StringTable.ReadString(975553) & Results(7)
+                                If System.Math.Abs(_currentRow.IntervalValues(1)) > 2.0# * Math.Sqrt(1.0# / _linReg.SampleCount) Then Results(7) = StringTable.ReadString(975553) & Results(7)
                             End If
                         End If
                     Else
@@ -343,7 +343,7 @@ Partial Friend NotInheritable Class RegressionReport7
                             If _linReg.SampleCount < 30.0# Then
                                 If System.Math.Abs(_currentRow.IntervalValues(1)) > 1.0# Then Results(6) = StringTable.ReadString(975553) & Results(6)
                             Else
-                                If System.Math.Abs(_currentRow.IntervalValues(1)) > 2.0# / Math.Sqrt(1.0# / _linReg.SampleCount) Then Results(6) = StringTable.ReadString(975553) & Results(6)
+                                If System.Math.Abs(_currentRow.IntervalValues(1)) > 2.0# * Math.Sqrt(1.0# / _linReg.SampleCount) Then Results(6) = StringTable.ReadString(975553) & Results(6)
                             End If
                         End If
                     End If
@@ -417,7 +417,7 @@ Partial Friend NotInheritable Class RegressionReport7
                         If _linReg.SampleCount < 30.0# Then
                             If System.Math.Abs(_currentRow.CenterValue) > 1.0# Then Results(3) = StringTable.ReadString(975553) & Results(3)
                         Else
-                            If System.Math.Abs(_currentRow.CenterValue) > 2.0# / Math.Sqrt(1.0# / _linReg.SampleCount) Then Results(3) = StringTable.ReadString(975553) & Results(3)
+                            If System.Math.Abs(_currentRow.CenterValue) > 2.0# * Math.Sqrt(1.0# / _linReg.SampleCount) Then Results(3) = StringTable.ReadString(975553) & Results(3)
                         End If
                     End If
                     If _currentRow.LowerBound <> -1.7E+308 Then
@@ -428,7 +428,7 @@ Partial Friend NotInheritable Class RegressionReport7
                         If _linReg.SampleCount < 30.0# Then
                             If System.Math.Abs(_currentRow.IntervalValues(1)) > 1.0# Then Results(7) = StringTable.ReadString(975553) & Results(7)
                         Else
-                            If System.Math.Abs(_currentRow.IntervalValues(1)) > 2.0# / Math.Sqrt(1.0# / _linReg.SampleCount) Then Results(7) = StringTable.ReadString(975553) & Results(7)
+                            If System.Math.Abs(_currentRow.IntervalValues(1)) > 2.0# * Math.Sqrt(1.0# / _linReg.SampleCount) Then Results(7) = StringTable.ReadString(975553) & Results(7)
                         End If
                     End If
                     AutoReportModule.AppendValues(Results(1), _linReg.DoubleFlag, Results(2), 0, Results(3), 0, Results(4), _linReg.DoubleFlag, Results(5), _linReg.DoubleFlag, Results(6), _linReg.DoubleFlag, Results(7), _linReg.DoubleFlag, Results(8), _linReg.DoubleFlag, _reportState, "", 0)
