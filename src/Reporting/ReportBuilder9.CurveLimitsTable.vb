@@ -78,7 +78,7 @@ Partial Friend NotInheritable Class ReportBuilder9
 		MedianValue = Curves(1).Variables(1).Count + Curves(2).Variables(1).Count - 2
 
 		Correlation = (Curves(1).Variables(1).Value05 + Curves(2).Variables(1).Value07) / MedianValue
-		Bandwidth = (Curves(2).Variables(1).Value07 + Curves(1).Variables(1).Value05) / MedianValue
+		Bandwidth = (Curves(1).Variables(1).Value07 + Curves(2).Variables(1).Value05) / MedianValue
 		RSquared = (Curves(2).Variables(1).Value06 + Curves(1).Variables(1).Value06) / MedianValue
 
 		' This is the critical value at the one-sided level 1 - ResidualValue. The ratio test

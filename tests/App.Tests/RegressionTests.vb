@@ -364,4 +364,36 @@ Public Class RegressionTests
         Assert.Equal(69.230769, table(2, 4), 5)
     End Sub
 
+    <Fact>
+    Public Sub CrossoverRatioLimitsTakeEachFormulationsOwnVariance()
+        ' Procedure 417's ratio table (slot 36): sequence 1 pairs (10, 12), (12, 16), (14, 20) and
+        ' sequence 2 pairs (10, 12), (14, 14), (18, 16). Formulation A (sequence 1's period 1,
+        ' sequence 2's period 2) has mean (12 + 14) / 2 = 13 and sums of squares 8 + 8; B
+        ' (sequence 1's period 2, sequence 2's period 1) mean (16 + 14) / 2 = 15 and sums of
+        ' squares 32 + 32; the cross products 16 + 16. On 4 df the variances are 4 and 16, the
+        ' covariance 8, and t(0.95, 4) = 2.13184679. Fieller's limits of the ratio B / A solve
+        ' (13r - 15)^2 = t^2 (1/3 + 1/3) / 4 (4r^2 - 16r + 16): r = 1.02303457 and 1.25376403,
+        ' shown as percents.
+        ProcedureRun.TypeColumns({10, 12, 14, 10, 14, 18}, {12, 16, 20, 12, 14, 16}, {1, 1, 1, 2, 2, 2})
+        Dim panel As ZENDEZO.PanelFrm = ProcedureRun.NewPanel(200)
+        panel.PanelObjects(1).V(0) = "1"
+        panel.PanelObjects(2).V(0) = "2"
+        panel.PanelObjects(3).V(0) = "3"
+        panel.PanelObjects(4).V(0) = "AB"
+        panel.PanelObjects(5).V(0) = "BA"
+        panel.PanelObjects(8).V(0) = "95"
+        panel.PanelObjects(27).V(0) = "0.05"
+        panel.PanelObjects(36).V(0) = 1
+
+        Dim procId As Integer = 417
+        Dim newProc As New ReportBuilder9
+        newProc.LoadPanelSettings(procId, panel.PanelObjects, panel)
+        GlobalSettings.IsProbabilityCalculated = False
+
+        ' The third row's cells stand side by side: the lower limit's 100, then the two limits.
+        Dim report As String = GlobalSettings.LastOutputForm.TextControl1.Text
+        Assert.Contains("100102.303457", report)
+        Assert.Contains("125.376402", report)
+    End Sub
+
 End Class
