@@ -25,7 +25,7 @@ Partial Friend NotInheritable Class ReportBuilder7
 			' group. Slot 0 is never used, and slot 8 stays Nothing, which leaves the eighth
 			' column blank.
 			ReDim _rowValues(8)
-			_rowValues(1) = GroupRecords(_groupIndex).Values(1)
+			_rowValues(1) = GroupRecords(_groupIndex).Labels(1)
 			' The observation count uses its own format string rather than _valueFormat.
 			_rowValues(2) = ListSamples.FormatNumberValue(_dataPoints(_groupIndex).Observations, StringTable.ReadString(5922))
 			_rowValues(3) = ListSamples.FormatNumberValue(_dataPoints(_groupIndex).Kappa, _valueFormat)
