@@ -118,7 +118,7 @@ Partial Public NotInheritable Class BoxPlotFrm
         Dim Y As Object
         Dim X As Control
         For Each Y In MainTabs.TabPages
-            For Each X In CType(Y, TabPage).Controls
+            For Each X In New System.Collections.ArrayList(CType(Y, TabPage).Controls)
                 FooterBorderPanel.Controls.Add(X)
             Next X
         Next Y

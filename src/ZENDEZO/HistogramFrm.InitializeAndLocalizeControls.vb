@@ -296,7 +296,7 @@ Partial Public NotInheritable Class HistogramFrm
         Dim TC As Control
 
         For Each TP In MainTabControl.TabPages
-            For Each CTL In TP.Controls
+            For Each CTL In New System.Collections.ArrayList(TP.Controls)
                 BlueBorderPanel2.Controls.Add(CTL)
             Next
         Next

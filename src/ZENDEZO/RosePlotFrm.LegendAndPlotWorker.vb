@@ -296,7 +296,7 @@ Partial Public NotInheritable Class RosePlotFrm
 		' Every page's controls are moved into one panel. Each button is linked to its page by the
 		' number in the control names.
 		For Each Page As TabPage In MainTabControl.TabPages
-			For Each Ctrl As Control In Page.Controls
+			For Each Ctrl As Control In New System.Collections.ArrayList(Page.Controls)
 				BottomBlueBorderPanel.Controls.Add(Ctrl)
 			Next Ctrl
 		Next Page

@@ -197,7 +197,7 @@ Partial Public NotInheritable Class ScatterPlotErrorFrm
         ' Moves every control from each tab page onto the bottom border panel, so all option boxes
         ' share one container.
         For Each ActiveBox In MainTabControl.TabPages
-            For Each Ctrl In ActiveBox.Controls
+            For Each Ctrl In New System.Collections.ArrayList(ActiveBox.Controls)
                 BottomBorderPanel.Controls.Add(Ctrl)
 
             Next

@@ -187,7 +187,7 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         ' longer hold them. LoadCaptions reads its labels from the tab pages and only finds those
         ' still there.
         For Each tabPage In MainTabControl.TabPages
-            For Each tabChild In tabPage.Controls
+            For Each tabChild In New System.Collections.ArrayList(tabPage.Controls)
                 AltBlueBorderPanel.Controls.Add(tabChild)
             Next
         Next

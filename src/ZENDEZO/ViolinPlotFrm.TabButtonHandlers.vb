@@ -117,7 +117,7 @@ Partial Public NotInheritable Class ViolinPlotFrm
         ' Adding a control to the panel takes it off its tab page. LoadLocalizedText finds labels
         ' through the tab pages, so it has to run before this.
         For Each TabPageTemp As TabPage In GetTabControl().TabPages
-            For Each ControlTemp As Control In TabPageTemp.Controls
+            For Each ControlTemp As Control In New System.Collections.ArrayList(TabPageTemp.Controls)
                 SecondBlueBorderPanel.Controls.Add(ControlTemp)
             Next
         Next

@@ -518,4 +518,38 @@ Public Class PlotWindowTests
         Return Double.Parse(box.Text, Globalization.CultureInfo.CurrentCulture)
     End Function
 
+    ''' <summary>
+    ''' The box plot, histogram and 3D surface windows move every control of their tab pages onto
+    ''' one panel (BoxPlotFrm.InitializeButtons, HistogramFrm.InitializeControls,
+    ''' SurfacePlot3DFrm.MoveTabControls): a page holding three controls is left empty, none is
+    ''' skipped as the page's collection shrinks.
+    ''' </summary>
+    <Fact>
+    Public Sub TabPageControlsAllMoveOntoTheOptionsPanel()
+        ProcedureRun.SetPlotDefaults()
+        Dim movers(,) As String = {{"BoxPlotFrm", "MainTabs", "InitializeButtons", "FooterBorderPanel"}, {"HistogramFrm", "MainTabControl", "InitializeControls", "BlueBorderPanel2"}, {"SurfacePlot3DFrm", "MainTabControl", "MoveTabControls", "AltBlueBorderPanel"}}
+        Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+        For i As Integer = 0 To movers.GetLength(0) - 1
+            Dim frm As Windows.Forms.Form = NewWindow(movers(i, 0))
+            Try
+                Dim page As Windows.Forms.TabPage = CType(Member(frm, movers(i, 1)), Windows.Forms.TabControl).TabPages(0)
+                Dim added() As Windows.Forms.Control = {New Windows.Forms.Label(), New Windows.Forms.Label(), New Windows.Forms.Label()}
+                page.Controls.Clear()
+                page.Controls.AddRange(added)
+                Try
+                    frm.GetType().GetMethod(movers(i, 2), flags).Invoke(frm, Nothing)
+                Catch ex As TargetInvocationException When TypeOf ex.InnerException Is IndexOutOfRangeException
+                    ' The box plot's button array, filled after the move, stops at this window's
+                    ' too few orange buttons.
+                End Try
+                Assert.Equal(0, page.Controls.Count)
+                For Each ctl As Windows.Forms.Control In added
+                    Assert.Same(Member(frm, movers(i, 3)), ctl.Parent)
+                Next
+            Finally
+                frm.Dispose()
+            End Try
+        Next
+    End Sub
+
 End Class
