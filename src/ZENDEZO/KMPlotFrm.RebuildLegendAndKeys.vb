@@ -141,9 +141,9 @@ Partial Public NotInheritable Class KMPlotFrm
         '       serve an on screen purpose because they are invisible so we just have to get the
         '       controls that are on them and incorporate them into the controls we need on screen.
         For Each TabLoc In MainTabControl.TabPages
-            For Each SplCntrls In TabLoc.Controls
-                ' Adding a control to another parent removes it from the tab page's collection
-                ' while that collection is being enumerated.
+            For Each SplCntrls In New System.Collections.ArrayList(TabLoc.Controls)
+                ' Adding a control to another parent removes it from the tab page's collection,
+                ' so a copy of that collection is enumerated.
                 BlueBorderPanelTwo.Controls.Add(SplCntrls)
             Next SplCntrls
         Next TabLoc

@@ -519,15 +519,15 @@ Public Class PlotWindowTests
     End Function
 
     ''' <summary>
-    ''' The box plot, histogram and 3D surface windows move every control of their tab pages onto
-    ''' one panel (BoxPlotFrm.InitializeButtons, HistogramFrm.InitializeControls,
-    ''' SurfacePlot3DFrm.MoveTabControls): a page holding three controls is left empty, none is
-    ''' skipped as the page's collection shrinks.
+    ''' The box plot, histogram, 3D surface and survival plot windows move every control of their tab
+    ''' pages onto one panel (BoxPlotFrm.InitializeButtons, HistogramFrm.InitializeControls,
+    ''' SurfacePlot3DFrm.MoveTabControls, KMPlotFrm.MoveControlsToTabs): a page holding three
+    ''' controls is left empty, none is skipped as the page's collection shrinks.
     ''' </summary>
     <Fact>
     Public Sub TabPageControlsAllMoveOntoTheOptionsPanel()
         ProcedureRun.SetPlotDefaults()
-        Dim movers(,) As String = {{"BoxPlotFrm", "MainTabs", "InitializeButtons", "FooterBorderPanel"}, {"HistogramFrm", "MainTabControl", "InitializeControls", "BlueBorderPanel2"}, {"SurfacePlot3DFrm", "MainTabControl", "MoveTabControls", "AltBlueBorderPanel"}}
+        Dim movers(,) As String = {{"BoxPlotFrm", "MainTabs", "InitializeButtons", "FooterBorderPanel"}, {"HistogramFrm", "MainTabControl", "InitializeControls", "BlueBorderPanel2"}, {"SurfacePlot3DFrm", "MainTabControl", "MoveTabControls", "AltBlueBorderPanel"}, {"KMPlotFrm", "MainTabControl", "MoveControlsToTabs", "BlueBorderPanelTwo"}}
         Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
         For i As Integer = 0 To movers.GetLength(0) - 1
             Dim frm As Windows.Forms.Form = NewWindow(movers(i, 0))
