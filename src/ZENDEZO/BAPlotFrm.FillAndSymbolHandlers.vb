@@ -181,16 +181,16 @@ Partial Public NotInheritable Class BAPlotFrm
 
         Dim CurrentControl As RenlevoControls.SplitButton = sender
         ' Index is the picked symbol image, while Index2 below is the symbol group chosen in
-        ' SymbolCharacterDrop; both are one-based.
+        ' the extra symbol list; both are one-based.
         Dim Index As Integer = CurrentControl.SelectedIndex + 1
 
         Select Case CurrentControl.Name
-            Case SymbolBtn.Name
-                Dim Index2 As Integer = SymbolCharacterDrop.SelectedIndex + 1
+            Case SplitButton22Alt.Name
+                Dim Index2 As Integer = GetCheckedListBox6().SelectedIndex + 1
                 AxisHelper.LoadSymbolStructureByIndex(Index, _plot.ExtraSymbols.Group(Index2))
                 ' The button image is redrawn from the group just updated so it matches the new
                 ' symbol.
-                PlotFormFactory.DrawSymbolImage(3, _plot.ExtraSymbols.Group(Index2), SymbolBtn.Image)
+                PlotFormFactory.DrawSymbolImage(3, _plot.ExtraSymbols.Group(Index2), SplitButton22Alt.Image)
 
         End Select
 
@@ -204,8 +204,8 @@ Partial Public NotInheritable Class BAPlotFrm
         Dim CurrentControl As RenlevoControls.SplitButton = sender
         Dim Index As Integer
         Select Case CurrentControl.Name
-            Case SymbolBtn.Name
-                Index = SymbolCharacterDrop.SelectedIndex + 1
+            Case SplitButton22Alt.Name
+                Index = GetCheckedListBox6().SelectedIndex + 1
                 _ghostAction = 46
                 ' _plotCounterA keeps the number of the symbol group under edit alongside the
                 ' _ghostAction code.
@@ -213,7 +213,7 @@ Partial Public NotInheritable Class BAPlotFrm
                 ' The dialog title ends with the one-based group number, so SelectedIndex 0 shows
                 ' as 1.
                 PlotRenderer3.EditSymbol(_plot.ExtraSymbols.Group(Index), StringTable.ReadString(56079) + Index.ToString, _formTypeIndex)
-                PlotFormFactory.DrawSymbolImage(3, _plot.ExtraSymbols.Group(Index), SymbolBtn.Image)
+                PlotFormFactory.DrawSymbolImage(3, _plot.ExtraSymbols.Group(Index), SplitButton22Alt.Image)
 
         End Select
 

@@ -132,16 +132,16 @@ Partial Public NotInheritable Class BarChartFrm
 	Private Sub OnSymbolImageChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
 		Dim ThisSplitButton As SplitButton = DirectCast(sender, SplitButton)
 		' Two indices meet here: the picked symbol comes from this button, and the group it is
-		' written to comes from the size combo.
+		' written to comes from the extra symbol list.
 		Dim ThisIndex0 As Integer = ThisSplitButton.SelectedIndex + 1
 		Dim ThisIndex As Integer
 		Select Case ThisSplitButton.Name
-			Case Me.cmdExtraSymbolImage.Name
-				' The first size entry selects Chart.ExtraSymbols.Group(1).
-				ThisIndex = Me.cmdExtraSymbolSize.SelectedIndex + 1
+			Case Me.SplitButton22.Name
+				' The first list entry selects Chart.ExtraSymbols.Group(1).
+				ThisIndex = Me.CheckedListBox100.SelectedIndex + 1
 				Call AxisHelper.LoadSymbolStructureByIndex(ThisIndex0, Chart.ExtraSymbols.Group(ThisIndex))
 				' Draws from the group just loaded, so the button image shows the new symbol.
-				Call PlotFormFactory.DrawSymbolImage(3, Chart.ExtraSymbols.Group(ThisIndex), Me.cmdExtraSymbolImage.Image)
+				Call PlotFormFactory.DrawSymbolImage(3, Chart.ExtraSymbols.Group(ThisIndex), Me.SplitButton22.Image)
 		End Select
 		Call Me.StartRedraw()
 	End Sub
@@ -149,13 +149,13 @@ Partial Public NotInheritable Class BarChartFrm
 		Dim ThisSplitButton As SplitButton = DirectCast(sender, SplitButton)
 		Dim ThisIndex As Integer
 		Select Case ThisSplitButton.Name
-			Case Me.cmdExtraSymbolImage.Name
-				ThisIndex = Me.cmdExtraSymbolSize.SelectedIndex + 1
+			Case Me.SplitButton22.Name
+				ThisIndex = Me.CheckedListBox100.SelectedIndex + 1
 				_ghostAction = 46
 				_rowIndexA = ThisIndex
 				Call PlotRenderer3.EditSymbol(Chart.ExtraSymbols.Group(ThisIndex), StringTable.ReadString(56079) + ThisIndex.ToString, FormType)
 				' Redrawn after the editor returns so the button image reflects the edited group.
-				Call PlotFormFactory.DrawSymbolImage(3, Chart.ExtraSymbols.Group(ThisIndex), Me.cmdExtraSymbolImage.Image)
+				Call PlotFormFactory.DrawSymbolImage(3, Chart.ExtraSymbols.Group(ThisIndex), Me.SplitButton22.Image)
 			Case Else
 				Dim T As Integer
 				Dim Trace As String

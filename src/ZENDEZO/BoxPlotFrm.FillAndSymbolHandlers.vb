@@ -161,27 +161,28 @@ Partial Public NotInheritable Class BoxPlotFrm
     End Sub
 
     ''' <summary>
-    ''' Loads the symbol picked from the list into the extra symbol group chosen in SymbolComboCmb.
+    ''' Loads the symbol picked from the button's window into the extra symbol group chosen in the
+    ''' extra symbol list.
     ''' </summary>
     Private Sub OnSymbolImageChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim Res As Integer
         Dim Group As Integer
         Res = CType(sender, SplitButton).SelectedIndex + 1
         Select Case CType(sender, SplitButton).Name
-            Case LineTypeSB0.Name
-                ' The groups are one-based. Combo index 0 selects Group(1).
-                Group = SymbolComboCmb.SelectedIndex + 1
+            Case SplitButtonSlot29.Name
+                ' The groups are one-based. List index 0 selects Group(1).
+                Group = GetCheckedList3().SelectedIndex + 1
                 AxisHelper.LoadSymbolStructureByIndex(Res, _boxPlot.ExtraSymbols.Group(Group))
                 ' The button image is redrawn from the group just loaded so that it shows the new
                 ' symbol.
-                PlotFormFactory.DrawSymbolImage(3, _boxPlot.ExtraSymbols.Group(Group), LineTypeSB0.Image)
+                PlotFormFactory.DrawSymbolImage(3, _boxPlot.ExtraSymbols.Group(Group), SplitButtonSlot29.Image)
         End Select
         RunBackgroundUpdate()
     End Sub
 
     ''' <summary>
-    ''' Opens the symbol editor for the extra symbol group chosen in SymbolComboCmb and records
-    ''' which group was edited.
+    ''' Opens the symbol editor for the extra symbol group chosen in the extra symbol list and
+    ''' records which group was edited.
     ''' </summary>
     Private Sub OnSymbolNameChanged(ByVal sender As Object, ByVal e As System.EventArgs)
 
@@ -190,15 +191,15 @@ Partial Public NotInheritable Class BoxPlotFrm
         Dim Txt As String
         Select Case CType(sender, SplitButton).Name
 
-            Case LineTypeSB0.Name
-                Res = SymbolComboCmb.SelectedIndex + 1
+            Case SplitButtonSlot29.Name
+                Res = GetCheckedList3().SelectedIndex + 1
                 _ghostAction = 46
                 ' SelectedSymbolIndex is set before the editor opens, using the same one-based
                 ' group number.
                 SelectedSymbolIndex = Res
                 PlotRenderer3.EditSymbol(_boxPlot.ExtraSymbols.Group(Res), StringTable.ReadString(56079) + Res.ToString, CurrentFormType)
                 ' The button image is redrawn after editing so that it matches the changed group.
-                PlotFormFactory.DrawSymbolImage(3, _boxPlot.ExtraSymbols.Group(Res), LineTypeSB0.Image)
+                PlotFormFactory.DrawSymbolImage(3, _boxPlot.ExtraSymbols.Group(Res), SplitButtonSlot29.Image)
             Case Else
                 Call SeriesModule.SplitTrailingInteger(CType(sender, SplitButton).Name, Txt, Group)
                 If Group = 0 Then

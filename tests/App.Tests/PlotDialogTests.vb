@@ -42,4 +42,58 @@ Public Class PlotDialogTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The bar chart's, box plot's and Bland-Altman plot's extra-symbol button (the split button each
+    ''' window's load binds to ExtraSymbols.Group(1), beside the extra-symbol list): its window's
+    ''' custom button opens the symbol editor for the group picked in the list, and OK there gives
+    ''' that group the edited symbol.
+    ''' </summary>
+    <Fact>
+    Public Sub ExtraSymbolButtonEditsTheListedGroupsSymbol()
+        ' The start's symbol tables, as the symbol editor's OK keeps its recent symbols there.
+        ProcedureRun.SetPlotDefaults()
+        GlobalSettings.ChartDimension.AssignShapes()
+        NumberParser2.SetDefaultStyles()
+        PlotRenderer3.BuildSymbolTables()
+        GlobalSettings.DefaultGraphicsStyle.Initialize()
+        NumberParser2.InitializeCodeTables()
+        NumberParser2.InitializeSymbolTables()
+        Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+        ' Window, its plot settings, the step binding the button, the step filling the list (given
+        ' group 2 to select) and the button.
+        Dim windows(,) As String = {{"BarChartFrm", "Chart", "InitSymbolButton", "FillExtraSymbolList", "SplitButton22"}, {"BoxPlotFrm", "_boxPlot", "ApplySymbolImage", "LoadSymbolGroups", "SplitButtonSlot29"}, {"BAPlotFrm", "_plot", "ApplySymbolImage", "FillRefGroupList", "SplitButton22Alt"}}
+        For i As Integer = 0 To windows.GetLength(0) - 1
+            Dim frm As Windows.Forms.Form = CType(Activator.CreateInstance(GetType(ZENDEZO.BarChartFrm).Assembly.GetType("ZENDEZO." & windows(i, 0))), Windows.Forms.Form)
+            Try
+                Dim plotField As FieldInfo = frm.GetType().GetField(windows(i, 1), flags)
+                Dim plot As ValueType = CType(plotField.GetValue(frm), ValueType)
+                Dim extraField As FieldInfo = plot.GetType().GetField("ExtraSymbols")
+                Dim extra As LegendStructures.SymbolGroupsStructure = CType(extraField.GetValue(plot), LegendStructures.SymbolGroupsStructure)
+                extra.Reset(1, ZENDEZO.Enums._ObjectNumType.Group, ZENDEZO.Enums._ObjectFormatSource.Multiple, GlobalSettings.DefaultEndIndex, Color.Red, 100, 0, 140, 80)
+                extraField.SetValue(plot, extra)
+                plotField.SetValue(frm, plot)
+                Dim size1 As Single = extra.Group(1).PcntSize
+
+                Dim button As RenlevoControls.SplitButton = CType(frm.GetType().GetProperty(windows(i, 4), flags).GetValue(frm), RenlevoControls.SplitButton)
+                button.Image = New Bitmap(24, 24)
+                frm.GetType().GetMethod(windows(i, 2), flags, Nothing, {GetType(RenlevoControls.SplitButton).MakeByRefType(), GetType(LegendStructures.SymbolStructure).MakeByRefType()}, Nothing).Invoke(frm, New Object() {button, extra.Group(1)})
+                frm.GetType().GetMethod(windows(i, 3), flags).Invoke(frm, New Object() {2})
+                ProcedureRun.WithDialog(Of ZENDEZO.SymbolFrm)(
+                    Sub()
+                        button.ShowWindow()
+                        button.DDWT.Controls.OfType(Of Windows.Forms.Button)().First(Function(b) b.Tag Is Nothing).PerformClick()
+                    End Sub,
+                    Sub(editor)
+                        editor.Symbol.PcntSize = 150
+                        editor.Button1.PerformClick()
+                    End Sub)
+                extra = CType(extraField.GetValue(plotField.GetValue(frm)), LegendStructures.SymbolGroupsStructure)
+                Assert.True(150.0F = extra.Group(2).PcntSize, windows(i, 0))
+                Assert.Equal(size1, extra.Group(1).PcntSize)
+            Finally
+                frm.Dispose()
+            End Try
+        Next
+    End Sub
+
 End Class
