@@ -162,16 +162,16 @@ Partial Public NotInheritable Class ViolinPlotFrm
         Dim ItemName As String
         Dim Item As Integer
 
-        If P.Name = ExtraSymbolsColorsSplitBut.Name Then
-            ' Groups are one-based: combo item 0 edits Group(1).
-            Index = ExtraSymbolGroupCombo.SelectedIndex + 1
+        If P.Name = SplitButton58.Name Then
+            ' Groups are one-based: list item 0 edits Group(1).
+            Index = GetCheckedList03().SelectedIndex + 1
             _ghostAction = 46
             ' The chosen group number is kept for the redraw that follows.
             _pendingDraws = Index
 
             Call PlotRenderer3.EditSymbol(_violinPlot.ExtraSymbols.Group(Index), StringTable.ReadString(56079) + Index.ToString, FormType)
             ' The button image is redrawn after the edit so it shows the group's new symbol.
-            Call PlotFormFactory.DrawSymbolImage(3, _violinPlot.ExtraSymbols.Group(Index), ExtraSymbolsColorsSplitBut.Image)
+            Call PlotFormFactory.DrawSymbolImage(3, _violinPlot.ExtraSymbols.Group(Index), SplitButton58.Image)
 
         Else
             ' The name is split into text and trailing number, so a button named with no trailing
@@ -193,16 +193,16 @@ Partial Public NotInheritable Class ViolinPlotFrm
 
     Private Sub HandleSymbolImageChanged(sender As Object, e As EventArgs)
         Dim P As SplitButton = CType(sender, SplitButton)
-        ' Index is the picked entry made one-based; the group it applies to comes from the combo,
-        ' not from this button.
+        ' Index is the picked entry made one-based; the group it applies to comes from the extra
+        ' symbol list, not from this button.
         Dim Index As Integer = P.SelectedIndex + 1
         Dim Nam As String = P.Name
 
-        If Nam = ExtraSymbolsColorsSplitBut.Name Then
-            ' Index2 is the group number from the combo, one-based like Index.
-            Dim Index2 As Integer = ExtraSymbolGroupCombo.SelectedIndex + 1
+        If Nam = SplitButton58.Name Then
+            ' Index2 is the group number from the list, one-based like Index.
+            Dim Index2 As Integer = GetCheckedList03().SelectedIndex + 1
             AxisHelper.LoadSymbolStructureByIndex(Index, _violinPlot.ExtraSymbols.Group(Index2))
-            PlotFormFactory.DrawSymbolImage(3, _violinPlot.ExtraSymbols.Group(Index2), ExtraSymbolsColorsSplitBut.Image)
+            PlotFormFactory.DrawSymbolImage(3, _violinPlot.ExtraSymbols.Group(Index2), SplitButton58.Image)
 
         End If
         RunPlotWorker()
