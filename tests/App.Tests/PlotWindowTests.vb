@@ -8,7 +8,8 @@
 ''' actual-size box unscales the picture; the splitter stops at the distance the first Load kept;
 ''' radio choices open the inputs they need; letting go of a dragged 3D chart, or pressing on it,
 ''' shows its angles in the orientation boxes, and the display window's spin turns the view each
-''' tick; the double dendrogram's custom gradient range opens its limits.
+''' tick; the double dendrogram's custom gradient range opens its limits, and each of its title,
+''' axis and legend text boxes edits a setting of its own.
 ''' </summary>
 Public Class PlotWindowTests
 
@@ -550,6 +551,48 @@ Public Class PlotWindowTests
                 frm.Dispose()
             End Try
         Next
+    End Sub
+
+    <Fact>
+    Public Sub DoubleDendrogramsSecondTitlesAndAxisCrossingEachHaveABoxThatEditsThem()
+        Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+        Dim frm As New ZENDEZO.DblDendroFrm
+        Try
+            ' The parts of the settings the text boxes write; the form is set up and a redraw is
+            ' under way, so an edit only queues the next one.
+            Dim plot As FieldInfo = GetType(ZENDEZO.DblDendroFrm).GetField("_dendroStructure", flags)
+            Dim d As PlotStructures.DblDendroStructure = CType(plot.GetValue(frm), PlotStructures.DblDendroStructure)
+            d.Labs.Initialize()
+            d.Axis = New LegendStructures.AxisParmsType(3) {}
+            d.GridLine1 = New LegendStructures.Line1Type(1) {}
+            d.GridLine2 = New LegendStructures.Line1Type(1) {}
+            d.Legend.ValueLabels2 = New LegendStructures.LegendGroupType(0) {}
+            plot.SetValue(frm, d)
+            SetLoaded(frm, "_isInitialized")
+            GetType(ZENDEZO.DblDendroFrm).GetField("_step", flags).SetValue(frm, 1)
+
+            ' The user types into every text box of the form and leaves it.
+            Dim edited As MethodInfo = GetType(ZENDEZO.DblDendroFrm).GetMethod("OnComboBoxTextChanged", flags)
+            Dim pending As New Stack(Of Windows.Forms.Control)({frm})
+            While pending.Count > 0
+                For Each c As Windows.Forms.Control In pending.Pop().Controls
+                    pending.Push(c)
+                    If TypeOf c Is Windows.Forms.ComboBox Then
+                        c.Text = "Typed into " & c.Name
+                        edited.Invoke(frm, New Object() {c, EventArgs.Empty})
+                    End If
+                Next
+            End While
+
+            ' The second top and bottom titles and the fourth axis's crossing were each written by
+            ' a box of their own, beside the fourth and third axis labels and the legend title.
+            d = CType(plot.GetValue(frm), PlotStructures.DblDendroStructure)
+            For Each written As String In {d.Labs.Title1(1).Text, d.Labs.Title2(1).Text, d.Axis(3).CrossesAxis, d.Axis(3).Label.Text, d.Axis(2).Label.Text, d.Legend.Label.Text}
+                Assert.StartsWith("Typed into ", written)
+            Next
+        Finally
+            frm.Dispose()
+        End Try
     End Sub
 
 End Class
