@@ -26,7 +26,7 @@ Partial Public NotInheritable Class FilterEditFrmNew
         ' A form shown modally is not disposed when it closes, so this instance is single-use and
         ' is disposed here after its result is read.
         Me.Dispose()
-        Return Result
+        Return Result = DialogResult.OK
     End Function
 
     Friend Function PromptForStatement(ByRef owner As Form, ByVal statement As String) As String

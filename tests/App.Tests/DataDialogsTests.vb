@@ -225,4 +225,24 @@ Public Class DataDialogsTests
         ProcedureRun.RaiseControlEvent(grd.PreviewSpread, "OnGotFocus", EventArgs.Empty)
     End Sub
 
+    ''' <summary>
+    ''' Data > Filter > Edit (FilterEditFrmNew.ShowFilterDialog): closed with Cancel it answers False and
+    ''' closed with OK it answers True, so a caller can tell a cancelled dialog from an accepted one.
+    ''' </summary>
+    <Fact>
+    Public Sub FilterDialogAnswersFalseOnCancelAndTrueOnOk()
+        Dim grd As ZENDEZO.GrdFrm = ProcedureRun.NewDataFile()
+        Dim cancelled As Boolean = True
+        Dim accepted As Boolean = False
+        ProcedureRun.WithDialog(Of ZENDEZO.FilterEditFrmNew)(
+            Sub() cancelled = New ZENDEZO.FilterEditFrmNew().ShowFilterDialog(grd._groupByDefinition.FilterValue, 0, grd),
+            Sub(dialog) dialog.ActionButton.PerformClick())
+        ProcedureRun.WithDialog(Of ZENDEZO.FilterEditFrmNew)(
+            Sub() accepted = New ZENDEZO.FilterEditFrmNew().ShowFilterDialog(grd._groupByDefinition.FilterValue, 0, grd),
+            Sub(dialog) dialog.CancelButton.PerformClick())
+
+        Assert.False(cancelled)
+        Assert.True(accepted)
+    End Sub
+
 End Class
