@@ -115,7 +115,7 @@ Partial Public NotInheritable Class GSOneMeanZNI
         End If
 
         If Looks(0).GSDesign = 7 Or Looks(0).GSDesign = 4 Then
-            A.GSParms.OrigLabel(4) = "Efficacy: Lower/Upper Boundary"
+            A.GSParms.OrigLabel(4) = "Futility: Upper/Lower Boundary"
         End If
 
         ' This must run after every OrigLabel override, or the overrides will not reach the
@@ -303,7 +303,7 @@ Partial Public NotInheritable Class GSOneMeanZNI
         End If
 
         If Looks(0).GSDesign = 7 Or Looks(0).GSDesign = 4 Then
-            A.GSParms.OrigLabel(4) = "Efficacy: Lower/Upper Boundary"
+            A.GSParms.OrigLabel(4) = "Futility: Upper/Lower Boundary"
         End If
 
         A.GSParms.BuildActiveLabels()
