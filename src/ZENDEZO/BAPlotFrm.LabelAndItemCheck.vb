@@ -32,8 +32,8 @@ Partial Public NotInheritable Class BAPlotFrm
                 _plot.Labs.Title1(3).Text = comboBoxNc7.Text
             Case comboBoxNc6.Name 'X Sub title
                 _plot.Labs.Title2(3).Text = comboBoxNc6.Text
-            Case comboBoxNc5.Name 'Y Title
-                _plot.Labs.Title1(0).Text = comboBoxNc5.Text
+            Case ComboBoxNC5Alt.Name 'Y Title
+                _plot.Labs.Title1(0).Text = ComboBoxNC5Alt.Text
             Case comboBoxNc4.Name 'Y Sub title
                 _plot.Labs.Title2(0).Text = comboBoxNc4.Text
             Case ComboBoxNc3.Name 'Z Title

@@ -595,4 +595,31 @@ Public Class PlotWindowTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub BlandAltmanYTitleAndLegendTitleBoxesEachEditTheirOwnLabel()
+        Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+        Dim frm As New ZENDEZO.BAPlotFrm
+        Try
+            ' A redraw is under way, so an edit only queues the next one.
+            Dim plot As FieldInfo = GetType(ZENDEZO.BAPlotFrm).GetField("_plot", flags)
+            Dim p As PlotPresets.BAPlotType = CType(plot.GetValue(frm), PlotPresets.BAPlotType)
+            p.Labs.Initialize()
+            plot.SetValue(frm, p)
+            SetLoaded(frm, "_initialized")
+            SetLoaded(frm, "_settingD")
+
+            Dim edited As MethodInfo = GetType(ZENDEZO.BAPlotFrm).GetMethod("HandleLabelTextChanged", flags)
+            frm.ComboBoxNC5Alt.Text = "Y title"
+            edited.Invoke(frm, New Object() {frm.ComboBoxNC5Alt, EventArgs.Empty})
+            frm.comboBoxNc5.Text = "Legend title"
+            edited.Invoke(frm, New Object() {frm.comboBoxNc5, EventArgs.Empty})
+
+            p = CType(plot.GetValue(frm), PlotPresets.BAPlotType)
+            Assert.Equal("Y title", p.Labs.Title1(0).Text)
+            Assert.Equal("Legend title", p.Legend.Label.Text)
+        Finally
+            frm.Dispose()
+        End Try
+    End Sub
+
 End Class
