@@ -40,12 +40,12 @@ Partial Public NotInheritable Class DblDendroFrm
                     _dendroStructure.Labs.Title1(0).Text = ComboBoxNC4.Text
                 Case ComboBoxNc3.Name
                     _dendroStructure.Labs.Title2(0).Text = ComboBoxNc3.Text
-                Case Title1Item1Combo.Name
-                    _dendroStructure.Labs.Title1(1).Text = Title1Item1Combo.Text
-                Case Title2Item1Combo.Name
-                    _dendroStructure.Labs.Title2(1).Text = Title2Item1Combo.Text
-                Case LegendLabelCombo.Name
-                    _dendroStructure.Legend.Label.Text = LegendLabelCombo.Text
+                Case _comboTitleTop2.Name
+                    _dendroStructure.Labs.Title1(1).Text = _comboTitleTop2.Text
+                Case _comboTitleBottom2.Name
+                    _dendroStructure.Labs.Title2(1).Text = _comboTitleBottom2.Text
+                Case _comboLegend.Name
+                    _dendroStructure.Legend.Label.Text = _comboLegend.Text
                 Case ComboBox052.Name
                     _dendroStructure.Legend.Label2.Text = ComboBox052.Text
                 Case SortCombo.Name

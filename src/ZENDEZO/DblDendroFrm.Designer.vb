@@ -217,9 +217,6 @@ Partial Class DblDendroFrm
     Friend WithEvents ComboBoxNC1 As RenlevoControls.ComboBoxNC
     Friend WithEvents ComboBoxNC2 As RenlevoControls.ComboBoxNC
     Friend WithEvents ComboBoxNc3 As RenlevoControls.ComboBoxNC
-    Friend WithEvents Title1Item1Combo As RenlevoControls.ComboBoxNC
-    Friend WithEvents Title2Item1Combo As RenlevoControls.ComboBoxNC
-    Friend WithEvents LegendLabelCombo As RenlevoControls.ComboBoxNC
     Friend WithEvents ComboBoxSlot23 As RenlevoControls.ComboBoxNC
     Friend WithEvents ComboBoxSlot25 As RenlevoControls.ComboBoxNC
     Friend WithEvents ComboBoxSlot27 As RenlevoControls.ComboBoxNC
@@ -2245,9 +2242,6 @@ Partial Class DblDendroFrm
         Me.ComboBoxNC1 = New RenlevoControls.ComboBoxNC()
         Me.ComboBoxNC2 = New RenlevoControls.ComboBoxNC()
         Me.ComboBoxNc3 = New RenlevoControls.ComboBoxNC()
-        Me.Title1Item1Combo = New RenlevoControls.ComboBoxNC()
-        Me.Title2Item1Combo = New RenlevoControls.ComboBoxNC()
-        Me.LegendLabelCombo = New RenlevoControls.ComboBoxNC()
         Me.ComboBoxSlot23 = New RenlevoControls.ComboBoxNC()
         Me.ComboBoxSlot25 = New RenlevoControls.ComboBoxNC()
         Me.ComboBoxSlot27 = New RenlevoControls.ComboBoxNC()
@@ -4112,9 +4106,6 @@ Partial Class DblDendroFrm
         Me._tabPanel5.Controls.Add(Me.ComboBoxNC1)
         Me._tabPanel5.Controls.Add(Me.ComboBoxNC2)
         Me._tabPanel5.Controls.Add(Me.ComboBoxNc3)
-        Me._tabPanel5.Controls.Add(Me.Title1Item1Combo)
-        Me._tabPanel5.Controls.Add(Me.Title2Item1Combo)
-        Me._tabPanel5.Controls.Add(Me.LegendLabelCombo)
         Me._tabPanel5.Controls.Add(Me.ComboBoxSlot23)
         Me._tabPanel5.Controls.Add(Me.ComboBoxSlot25)
         Me._tabPanel5.Controls.Add(Me.ComboBoxSlot27)
@@ -6363,9 +6354,6 @@ Partial Class DblDendroFrm
         Me.ComboBoxNC1.Name = "ComboBoxNC1"
         Me.ComboBoxNC2.Name = "ComboBoxNC2"
         Me.ComboBoxNc3.Name = "ComboBoxNc3"
-        Me.Title1Item1Combo.Name = "Title1Item1Combo"
-        Me.Title2Item1Combo.Name = "Title2Item1Combo"
-        Me.LegendLabelCombo.Name = "LegendLabelCombo"
         Me.ComboBoxSlot23.Name = "ComboBoxSlot23"
         Me.ComboBoxSlot25.Name = "ComboBoxSlot25"
         Me.ComboBoxSlot27.Name = "ComboBoxSlot27"

@@ -207,11 +207,11 @@ Partial Public NotInheritable Class DblDendroFrm
 
     SetCheckAndPanelEnabled(CheckBoxNc1, PanelNC10, _dendroStructure.Labs.Title1(1).Active)
 
-    SetComboTextAndValue(Title1Item1Combo, Ttl20, _dendroStructure.Labs.Title1(1).Text)
+    SetComboTextAndValue(_comboTitleTop2, Ttl20, _dendroStructure.Labs.Title1(1).Text)
 
     SetCheckAndPanelEnabled(CheckBoxNc2, PanelNC9, _dendroStructure.Labs.Title2(1).Active)
 
-    SetComboTextAndValue(Title2Item1Combo, Ttl20, _dendroStructure.Labs.Title2(1).Text)
+    SetComboTextAndValue(_comboTitleBottom2, Ttl20, _dendroStructure.Labs.Title2(1).Text)
 
     WireButtonClick(Button14)
 
@@ -625,7 +625,7 @@ Partial Public NotInheritable Class DblDendroFrm
 
     Dim Lab12 As String = StringTable.ReadString(60160)
 
-    SetComboTextAndValue(LegendLabelCombo, Lab12, _dendroStructure.Legend.Label.Text)
+    SetComboTextAndValue(_comboLegend, Lab12, _dendroStructure.Legend.Label.Text)
 
     SetComboTextAndValue(ComboBox052, Lab12, _dendroStructure.Legend.Label2.Text)
 
