@@ -343,19 +343,19 @@ Partial Public NotInheritable Class DblDendroFrm
         Dim temp_splitbtn As SplitButton = DirectCast(sender, SplitButton)
         ' The symbol index is one-based, so the first list entry gives 1.
         index = temp_splitbtn.SelectedIndex + 1
-        ' cboSymbolNum5Plus is the only case handled. Any other sender skips the update but still
-        ' starts the refresh.
+        ' The extra symbol button is the only case handled. Any other sender skips the update but
+        ' still starts the refresh.
         Select Case temp_splitbtn.Name
-            Case cboSymbolNum5Plus.Name
+            Case GetSplitButton54.Name
                 Dim series As Integer
                 ' The symbol group is one-based. With no series selected SelectedIndex is -1,
                 ' which gives group 0.
-                series = cboSymbolSeries5Plus.SelectedIndex + 1
+                series = GetCheckedListBox24.SelectedIndex + 1
                 ' The group is loaded before the image is drawn, so the button image shows the
                 ' newly chosen symbol.
                 Call AxisHelper.LoadSymbolStructureByIndex(index, _dendroStructure.ExtraSymbols.Group(series))
 
-                PlotFormFactory.DrawSymbolImage(3, _dendroStructure.ExtraSymbols.Group(series), cboSymbolNum5Plus.Image)
+                PlotFormFactory.DrawSymbolImage(3, _dendroStructure.ExtraSymbols.Group(series), GetSplitButton54.Image)
 
         End Select
         Me.StartBackgroundWork()
