@@ -216,8 +216,8 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
         btnnname = SB.Name
 
-        ' Data symbols always use Group(0). Extra symbols use the group picked in
-        ' cmbExtraSymbolIndex, shifted by one, so combo entry 0 edits Group(1).
+        ' Data symbols always use Group(0). Extra symbols use the group picked in the extra
+        ' symbol list, shifted by one, so list entry 0 edits Group(1).
         If btnnname = btnDataSymbols.Name Then
             AxisHelper.LoadSymbolTemplate(SymbolIndex, SurfacePlot.DataSymbols.Group(0))
             ' The button's picture is redrawn with the new symbol and then assigned back, so the
@@ -226,14 +226,14 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
             PlotFormFactory.DrawClonedSymbol(3, SurfacePlot.DataSymbols.Group(0), CurPic)
             btnDataSymbols.Image = CurPic
-        ElseIf btnnname = btnExtraDataSymbols.Name Then
-            GoalSymbolIndex = cmbExtraSymbolIndex.SelectedIndex + 1
+        ElseIf btnnname = SplitButtonSlot2.Name Then
+            GoalSymbolIndex = GetCheckedListBox47().SelectedIndex + 1
 
             AxisHelper.LoadSymbolStructureByIndex(SymbolIndex, SurfacePlot.ExtraSymbols.Group(GoalSymbolIndex))
-            CurPic = btnExtraDataSymbols.Image
+            CurPic = SplitButtonSlot2.Image
 
             PlotFormFactory.DrawSymbolImage(3, SurfacePlot.ExtraSymbols.Group(GoalSymbolIndex), CurPic)
-            btnExtraDataSymbols.Image = CurPic
+            SplitButtonSlot2.Image = CurPic
         End If
 
 
@@ -259,12 +259,12 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
             AxisHelper.ShowSymbol3DFormForButtonIndex("Data Symbols-Data Points", SB, SurfacePlot.DataSymbols, FormType)
 
-        ElseIf CurButton = btnExtraDataSymbols.Name Then
+        ElseIf CurButton = SplitButtonSlot2.Name Then
 
             Dim t As Integer
 
-            ' Combo entry 0 maps to group 1. With no selection (-1) this addresses Group(0).
-            t = cmbExtraSymbolIndex.SelectedIndex + 1
+            ' List entry 0 maps to group 1. With no selection (-1) this addresses Group(0).
+            t = GetCheckedListBox47().SelectedIndex + 1
 
             _ghostAction = 46
             ' Recorded only for extra symbol groups. The data symbols branch leaves it unchanged.
@@ -273,10 +273,10 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
 
             Dim CurPic As System.Drawing.Image
 
-            CurPic = btnExtraDataSymbols.Image
+            CurPic = SplitButtonSlot2.Image
 
             PlotFormFactory.DrawSymbolImage(3, SurfacePlot.ExtraSymbols.Group(t), CurPic)
-            btnExtraDataSymbols.Image = CurPic
+            SplitButtonSlot2.Image = CurPic
 
         End If
 

@@ -43,10 +43,10 @@ Public Class PlotDialogTests
     End Sub
 
     ''' <summary>
-    ''' The bar chart's, box plot's, Bland-Altman plot's and violin plot's extra-symbol button (the
-    ''' split button each window's load binds to ExtraSymbols.Group(1), beside the extra-symbol
-    ''' list): its window's custom button opens the symbol editor for the group picked in the list,
-    ''' and OK there gives that group the edited symbol.
+    ''' The bar chart's, box plot's, Bland-Altman plot's, violin plot's and 3D surface plot's
+    ''' extra-symbol button (the split button each window's load binds to ExtraSymbols.Group(1),
+    ''' beside the extra-symbol list): its window's custom button opens the symbol editor for the
+    ''' group picked in the list, and OK there gives that group the edited symbol.
     ''' </summary>
     <Fact>
     Public Sub ExtraSymbolButtonEditsTheListedGroupsSymbol()
@@ -61,7 +61,7 @@ Public Class PlotDialogTests
         Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
         ' Window, its plot settings, the step binding the button, the step filling the list (given
         ' group 2 to select) and the button.
-        Dim windows(,) As String = {{"BarChartFrm", "Chart", "InitSymbolButton", "FillExtraSymbolList", "SplitButton22"}, {"BoxPlotFrm", "_boxPlot", "ApplySymbolImage", "LoadSymbolGroups", "SplitButtonSlot29"}, {"BAPlotFrm", "_plot", "ApplySymbolImage", "FillRefGroupList", "SplitButton22Alt"}, {"ViolinPlotFrm", "_violinPlot", "SetSplitButtonSymbol", "BuildSymbolGroupCombo", "SplitButton58"}}
+        Dim windows(,) As String = {{"BarChartFrm", "Chart", "InitSymbolButton", "FillExtraSymbolList", "SplitButton22"}, {"BoxPlotFrm", "_boxPlot", "ApplySymbolImage", "LoadSymbolGroups", "SplitButtonSlot29"}, {"BAPlotFrm", "_plot", "ApplySymbolImage", "FillRefGroupList", "SplitButton22Alt"}, {"ViolinPlotFrm", "_violinPlot", "SetSplitButtonSymbol", "BuildSymbolGroupCombo", "SplitButton58"}, {"SurfacePlot3DFrm", "SurfacePlot", "InitSymbolSplitButton", "PopulateGroupList", "SplitButtonSlot2"}}
         For i As Integer = 0 To windows.GetLength(0) - 1
             Dim frm As Windows.Forms.Form = CType(Activator.CreateInstance(GetType(ZENDEZO.BarChartFrm).Assembly.GetType("ZENDEZO." & windows(i, 0))), Windows.Forms.Form)
             Try
