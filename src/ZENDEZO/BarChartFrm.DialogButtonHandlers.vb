@@ -131,7 +131,7 @@ Namespace ZENDEZO
             ElseIf ControlString = DirectCast(SplitButton2, Control).Name Then
                 Target = SplitButton2
                 PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.Axis(0).Line)
-                SplitButton22 = Target
+                SplitButton2 = Target
             ElseIf ControlString = DirectCast(SplitButton4, Control).Name Then
                 Target = SplitButton4
                 PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.Axis(1).Line)
