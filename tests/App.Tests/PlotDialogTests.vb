@@ -96,4 +96,35 @@ Public Class PlotDialogTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' A Y-axis line style picked on the bar chart leaves the extra-symbol button bound: a symbol
+    ''' picked on that button afterwards still goes to the group picked in the extra-symbol list.
+    ''' </summary>
+    <Fact>
+    Public Sub BarChartExtraSymbolPickStillWorksAfterAYAxisLinePick()
+        ProcedureRun.SetPlotDefaults()
+        GlobalSettings.ChartDimension.AssignShapes()
+        NumberParser2.SetDefaultStyles()
+        PlotRenderer3.BuildSymbolTables()
+        GlobalSettings.DefaultGraphicsStyle.Initialize()
+        NumberParser2.InitializeCodeTables()
+        NumberParser2.InitializeSymbolTables()
+        Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+        Dim frm As New ZENDEZO.BarChartFrm
+        Try
+            frm.Chart.ExtraSymbols.Reset(1, ZENDEZO.Enums._ObjectNumType.Group, ZENDEZO.Enums._ObjectFormatSource.Multiple, GlobalSettings.DefaultEndIndex, Color.Red, 100, 0, 140, 80)
+            frm.Chart.Axis = New LegendStructures.AxisParmsType(3) {}
+            Dim button As RenlevoControls.SplitButton = frm.SplitButton22
+            button.Image = New Bitmap(24, 24)
+            GetType(ZENDEZO.BarChartFrm).GetMethod("FillExtraSymbolList", flags).Invoke(frm, New Object() {2})
+            ' The user picks a Y-axis line style, then the tenth symbol on the extra-symbol button.
+            GetType(ZENDEZO.BarChartFrm).GetMethod("OnLineSettingChanged", flags).Invoke(frm, New Object() {frm.SplitButton2, EventArgs.Empty})
+            button.SelectedIndex = 9
+            GetType(ZENDEZO.BarChartFrm).GetMethod("OnSymbolImageChanged", flags).Invoke(frm, New Object() {button, EventArgs.Empty})
+            Assert.Equal(GlobalSettings.DefaultPrintOptions.StandardSymbols(10).BorderColor, frm.Chart.ExtraSymbols.Group(2).BorderColor)
+        Finally
+            frm.Dispose()
+        End Try
+    End Sub
+
 End Class
