@@ -147,11 +147,11 @@ Namespace ZENDEZO
             ElseIf ControlString = DirectCast(GetSplitButton14(), Control).Name Then
                 Target = GetSplitButton14()
                 PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.BarS.ConnectBetweenMeans.Line)
-                SplitButton12 = Target
+                SplitButton14 = Target
             ElseIf ControlString = DirectCast(SplitButton13, Control).Name Then
                 Target = SplitButton13
                 PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.Legend.Frame)
-                SplitButton14 = Target
+                SplitButton13 = Target
             ElseIf ControlString = DirectCast(SplitButton032, Control).Name Then
                 Target = SplitButton032
                 PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.Axis(0).GridMajor.Line)
@@ -179,7 +179,7 @@ Namespace ZENDEZO
             ElseIf ControlString = DirectCast(SplitButton24, Control).Name Then
                 Target = SplitButton24
                 PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.BarExtendLine.Line)
-                SplitButton2 = Target
+                SplitButton24 = Target
             ElseIf ControlString = DirectCast(SplitButton046, Control).Name Then
                 Target = SplitButton046
                 PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.GridLine1(1).Line)
@@ -201,7 +201,7 @@ Namespace ZENDEZO
                 ' The line edited is the one selected in the checked list box, shifted by one:
                 ' selection 0 edits Chart.Line(1).
                 PlotRenderer3.DrawLinePreview(LineToGet, Target, Chart.Line(GetCheckedListBox098().SelectedIndex + 1).Line)
-                SplitButton13 = Target
+                SplitButton1 = Target
             End If
             ' Runs after every branch, so the chart is redrawn even when no button matched.
             StartRedraw()

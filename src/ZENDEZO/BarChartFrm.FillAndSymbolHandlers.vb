@@ -12,75 +12,75 @@ Partial Public NotInheritable Class BarChartFrm
 	Private Sub ChartButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 		Dim SB As SplitButton = DirectCast(sender, SplitButton)
 		Select Case SB.Name
-			Case Me.cmdYEndSymbolLine.Name
+			Case Me.SplitButton2.Name
 				_ghostAction = 301
-				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55254), Me.cmdYEndSymbolLine, Chart.Axis(0).Line, Chart.Axis(0).LineAddEnds, FormType)
-			Case Me.cmdXEndSymbolLine.Name
+				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55254), Me.SplitButton2, Chart.Axis(0).Line, Chart.Axis(0).LineAddEnds, FormType)
+			Case Me.SplitButton4.Name
 				_ghostAction = 302
-				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55297), Me.cmdXEndSymbolLine, Chart.Axis(1).Line, Chart.Axis(1).LineAddEnds, FormType)
-			Case Me.cmdY2EndSymbolLine.Name
+				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55297), Me.SplitButton4, Chart.Axis(1).Line, Chart.Axis(1).LineAddEnds, FormType)
+			Case Me.SplitButton5.Name
 				_ghostAction = 303
-				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55342), Me.cmdY2EndSymbolLine, Chart.Axis(2).Line, Chart.Axis(2).LineAddEnds, FormType)
-			Case Me.cmdX2EndSymbolLine.Name
+				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55342), Me.SplitButton5, Chart.Axis(2).Line, Chart.Axis(2).LineAddEnds, FormType)
+			Case Me.SplitButton3.Name
 				_ghostAction = 304
-				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55383), Me.cmdX2EndSymbolLine, Chart.Axis(3).Line, Chart.Axis(3).LineAddEnds, FormType)
-			Case Me.cmdConnectLine.Name
+				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55383), Me.SplitButton3, Chart.Axis(3).Line, Chart.Axis(3).LineAddEnds, FormType)
+			Case Me.SplitButton14.Name
 				_ghostAction = 573
-				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88694), Me.cmdConnectLine, Chart.BarS.ConnectBetweenMeans.Line, Chart.BarS.ConnectBetweenMeans.LineAddEnds, FormType)
+				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88694), Me.SplitButton14, Chart.BarS.ConnectBetweenMeans.Line, Chart.BarS.ConnectBetweenMeans.LineAddEnds, FormType)
 				'*******************************************************************
-			Case Me.cmdYmajorline.Name
+			Case Me.SplitButton032.Name
 				_ghostAction = 305
-				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88771), Me.cmdYmajorline, Chart.Axis(0).GridMajor.Line, Chart.Axis(0).GridMajor.LineAddEnds, FormType)
+				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88771), Me.SplitButton032, Chart.Axis(0).GridMajor.Line, Chart.Axis(0).GridMajor.LineAddEnds, FormType)
 				' Only axis 0 is edited through this button, and axis 1 takes a clone of its major
 				' grid style, so both axes draw the same major grid.
 				Chart.Axis(1).GridMajor.Line = CType(Chart.Axis(0).GridMajor.Line.Clone(), LegendStructures.LineGroupsStructure)
-			Case Me.cmdYminorline.Name
+			Case Me.SplitButton030.Name
 				_ghostAction = 306
-				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88852), Me.cmdYminorline, Chart.Axis(0).GridMinor.Line, Chart.Axis(0).GridMinor.LineAddEnds, FormType)
+				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88852), Me.SplitButton030, Chart.Axis(0).GridMinor.Line, Chart.Axis(0).GridMinor.LineAddEnds, FormType)
 				' Axis 1 takes a clone of the minor grid style from axis 0, keeping the pair
 				' matched.
 				Chart.Axis(1).GridMinor.Line = CType(Chart.Axis(0).GridMinor.Line.Clone(), LegendStructures.LineGroupsStructure)
-			Case Me.cmdXmajorline.Name
+			Case Me.SplitButton004.Name
 				_ghostAction = 307
-				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88933), Me.cmdXmajorline, Chart.Axis(3).GridMajor.Line, Chart.Axis(3).GridMajor.LineAddEnds, FormType)
+				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88933), Me.SplitButton004, Chart.Axis(3).GridMajor.Line, Chart.Axis(3).GridMajor.LineAddEnds, FormType)
 				' This pairing is reversed: axis 3 is edited and axis 2 takes the clone.
 				Chart.Axis(2).GridMajor.Line = CType(Chart.Axis(3).GridMajor.Line.Clone(), LegendStructures.LineGroupsStructure)
-			Case Me.cmdXminorline.Name
+			Case Me.SplitButton002.Name
 				_ghostAction = 308
-				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88990), Me.cmdXminorline, Chart.Axis(3).GridMinor.Line, Chart.Axis(3).GridMinor.LineAddEnds, FormType)
+				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(88990), Me.SplitButton002, Chart.Axis(3).GridMinor.Line, Chart.Axis(3).GridMinor.LineAddEnds, FormType)
 				' Axis 2 takes a clone of the minor grid style from axis 3, as for the major grid.
 				Chart.Axis(2).GridMinor.Line = CType(Chart.Axis(3).GridMinor.Line.Clone(), LegendStructures.LineGroupsStructure)
 
 
-			Case Me.cmdBarExtendLine.Name
+			Case Me.SplitButton24.Name
 				_ghostAction = 333
-				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89075), Me.cmdBarExtendLine, Chart.BarExtendLine.Line, Chart.BarExtendLine.LineAddEnds, FormType)
+				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89075), Me.SplitButton24, Chart.BarExtendLine.Line, Chart.BarExtendLine.LineAddEnds, FormType)
 
-			Case Me.cmdOrd1.Name
+			Case Me.SplitButton046.Name
 				_ghostAction = 309
-				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89132), Me.cmdOrd1, Chart.GridLine1(1).Line, Chart.GridLine1(1).LineAddEnds, FormType)
-			Case Me.cmdOrd2.Name
+				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89132), Me.SplitButton046, Chart.GridLine1(1).Line, Chart.GridLine1(1).LineAddEnds, FormType)
+			Case Me.SplitButton036.Name
 				_ghostAction = 310
-				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89211), Me.cmdOrd2, Chart.GridLine2(1).Line, Chart.GridLine2(1).LineAddEnds, FormType)
-			Case Me.cmdAbs1.Name
+				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89211), Me.SplitButton036, Chart.GridLine2(1).Line, Chart.GridLine2(1).LineAddEnds, FormType)
+			Case Me.SplitButton018.Name
 				_ghostAction = 311
-				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89132), Me.cmdAbs1, Chart.GridLine1(0).Line, Chart.GridLine1(0).LineAddEnds, FormType)
-			Case Me.cmdAbs2.Name
+				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89132), Me.SplitButton018, Chart.GridLine1(0).Line, Chart.GridLine1(0).LineAddEnds, FormType)
+			Case Me.SplitButton012.Name
 				_ghostAction = 312
-				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89290), Me.cmdAbs2, Chart.GridLine2(0).Line, Chart.GridLine2(0).LineAddEnds, FormType)
+				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(89290), Me.SplitButton012, Chart.GridLine2(0).Line, Chart.GridLine2(0).LineAddEnds, FormType)
 				'*********************************
-			Case Me.cmdBackgrondFrameLine.Name
+			Case Me.SplitButton058.Name
 				_ghostAction = 329
-				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55907), Me.cmdBackgrondFrameLine, Chart.PlotData.BackgroundFrame, Chart.PlotData.BackgroundFrameAddEnds, FormType)
-			Case Me.cmdlegendline.Name
+				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55907), Me.SplitButton058, Chart.PlotData.BackgroundFrame, Chart.PlotData.BackgroundFrameAddEnds, FormType)
+			Case Me.SplitButton13.Name
 				_ghostAction = 319
-				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55964), Me.cmdlegendline, Chart.Legend.Frame, Chart.Legend.FrameAddEnds, FormType)
-			Case Me.cmdLine.Name
-				' The combo is zero-based and Chart.Line is indexed from one, so the first entry,
+				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(55964), Me.SplitButton13, Chart.Legend.Frame, Chart.Legend.FrameAddEnds, FormType)
+			Case Me.SplitButton1.Name
+				' The list is zero-based and Chart.Line is indexed from one, so the first entry,
 				' SelectedIndex 0, edits Chart.Line(1).
-				Dim Index As Integer = Me.cboLine.SelectedIndex + 1
+				Dim Index As Integer = Me.CheckedListBox098.SelectedIndex + 1
 				_ghostAction = 320
-				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(56013) & Index.ToString & StringTable.ReadString(55239), Me.cmdLine, Chart.Line(Index).Line, Chart.Line(Index).LineAddEnds, FormType)
+				Call AxisHelper.ShowLineStyleDialog(StringTable.ReadString(56013) & Index.ToString & StringTable.ReadString(55239), Me.SplitButton1, Chart.Line(Index).Line, Chart.Line(Index).LineAddEnds, FormType)
 		End Select
 		' Runs even when no case matched, so every click through this handler redraws.
 		Call Me.StartRedraw()
@@ -98,12 +98,12 @@ Partial Public NotInheritable Class BarChartFrm
 		' The first picker entry maps to 1, matching the one-based values passed on.
 		Dim ThisIndex As Integer = ThisSplitButton.SelectedIndex + 1
 		Select Case ThisSplitButton.Name
-			Case Me.cmdPlotAreaColor.Name
-				Call PlotRenderer3.UpdateSplitButtonImage(1, ThisIndex, Me.cmdPlotAreaColor, Chart.PlotData.BackgroundFill)
-			Case Me.cmdBackgroundColor.Name
-				Call PlotRenderer3.UpdateSplitButtonImage(1, ThisIndex, Me.cmdBackgroundColor, Chart.PlotData.InteriorFill)
-			Case Me.cmdlegendcolor.Name
-				Call PlotRenderer3.UpdateSplitButtonImage(1, ThisIndex, Me.cmdlegendcolor, Chart.Legend.Fill)
+			Case Me.SplitButton066.Name
+				Call PlotRenderer3.UpdateSplitButtonImage(1, ThisIndex, Me.SplitButton066, Chart.PlotData.BackgroundFill)
+			Case Me.SplitButton12.Name
+				Call PlotRenderer3.UpdateSplitButtonImage(1, ThisIndex, Me.SplitButton12, Chart.PlotData.InteriorFill)
+			Case Me.SplitButton23.Name
+				Call PlotRenderer3.UpdateSplitButtonImage(1, ThisIndex, Me.SplitButton23, Chart.Legend.Fill)
 		End Select
 		Call Me.StartRedraw()
 
@@ -111,15 +111,15 @@ Partial Public NotInheritable Class BarChartFrm
 	Private Sub OnFillColorOpening(ByVal sender As System.Object, ByVal e As System.EventArgs)
 		Dim ThisSplitButton As SplitButton = DirectCast(sender, SplitButton)
 		Select Case ThisSplitButton.Name
-			Case Me.cmdPlotAreaColor.Name
+			Case Me.SplitButton066.Name
 				_ghostAction = 44
-				Call PlotRenderer3.EditFill(Me.cmdPlotAreaColor, Chart.PlotData.BackgroundFill, FormType)
-			Case Me.cmdBackgroundColor.Name
+				Call PlotRenderer3.EditFill(Me.SplitButton066, Chart.PlotData.BackgroundFill, FormType)
+			Case Me.SplitButton12.Name
 				_ghostAction = 45
-				Call PlotRenderer3.EditFill(Me.cmdBackgroundColor, Chart.PlotData.InteriorFill, FormType)
-			Case Me.cmdlegendcolor.Name
+				Call PlotRenderer3.EditFill(Me.SplitButton12, Chart.PlotData.InteriorFill, FormType)
+			Case Me.SplitButton23.Name
 				_ghostAction = 43
-				Call PlotRenderer3.EditFill(Me.cmdlegendcolor, Chart.Legend.Fill, FormType)
+				Call PlotRenderer3.EditFill(Me.SplitButton23, Chart.Legend.Fill, FormType)
 		End Select
 		Call Me.StartRedraw()
 	End Sub

@@ -85,10 +85,10 @@ Partial Public NotInheritable Class BarChartFrm
             GetTextBox3().Text = .Y12
             GetTextBox1().Text = .Y22
             Dim LineButton As SplitButton = GetSplitButton1()
-            ' The preview is drawn into the button fetched here, and SetSplitButton13 then stores
+            ' The preview is drawn into the button fetched here, and SplitButton1 then stores
             ' that button back.
             PlotRenderer3.DrawLinePreview(0, LineButton, .Line)
-            SplitButton13 = LineButton
+            SplitButton1 = LineButton
         End With
         FillVLabelList(Chart.NumLines - 1)
         DisableFirstOption()
