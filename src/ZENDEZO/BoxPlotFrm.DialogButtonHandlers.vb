@@ -168,9 +168,9 @@ Partial Public NotInheritable Class BoxPlotFrm
         ElseIf Nm = SplitButton7.Name Then
             PlotRenderer3.DrawLinePreview(Sel, SplitButton7, _boxPlot.GridLine2(0).Line)
         ElseIf Nm = SplitButton.Name Then
-            ' Series lines are indexed from one; with no series selected, SelectedIndex is -1 and
-            ' this reads Line(0).
-            PlotRenderer3.DrawLinePreview(Sel, SplitButton, _boxPlot.Line(cmboSeries.SelectedIndex + 1).Line)
+            ' Series lines are indexed from one; with no line selected in the list, SelectedIndex is
+            ' -1 and this reads Line(0).
+            PlotRenderer3.DrawLinePreview(Sel, SplitButton, _boxPlot.Line(GetCheckedList2().SelectedIndex + 1).Line)
         End If
         ' Runs after every click, even when no button name matched.
         Call RunBackgroundUpdate()

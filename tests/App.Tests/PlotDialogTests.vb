@@ -127,4 +127,71 @@ Public Class PlotDialogTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The bar chart's and box plot's legend-frame line button and interior-fill button (the split
+    ''' buttons each window's load binds to Legend.Frame and PlotData.InteriorFill): each one's custom
+    ''' button opens the line or fill editor on that element, in the bar chart also after a line was
+    ''' selected in the line list and a line style picked on the button of the line connecting the means.
+    ''' </summary>
+    <Fact>
+    Public Sub LineAndFillButtonsOpenTheEditorOnTheirElement()
+        ProcedureRun.SetPlotDefaults()
+        GlobalSettings.ChartDimension.AssignShapes()
+        NumberParser2.SetDefaultStyles()
+        PlotRenderer3.BuildSymbolTables()
+        GlobalSettings.DefaultGraphicsStyle.Initialize()
+        NumberParser2.InitializeCodeTables()
+        Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+        Dim barChart As New ZENDEZO.BarChartFrm, boxPlot As New ZENDEZO.BoxPlotFrm
+        Try
+            ' Window, its plot settings, the custom-button handlers of its line and fill buttons, and
+            ' those buttons.
+            Dim windows(,) As Object = {{barChart, "Chart", "ChartButton_Click", barChart.SplitButton13, "OnFillColorOpening", barChart.SplitButton12}, {boxPlot, "_boxPlot", "OnLineStyleButtonClick", boxPlot.ExportSplitButton, "OnFillPickerClick", boxPlot.SplitButton01}}
+            barChart.Chart.NumLines = 1
+            ReDim barChart.Chart.Line(1)
+            barChart.Chart.Line(1).Line.Configure(ZENDEZO.Enums._ObjectNumType.One, 0, 0, Color.Black)
+            barChart.Chart.Legend.NumVLab = 1
+            ReDim barChart.Chart.Legend.ValueLabels2(1)
+            barChart.Chart.BarS.ConnectBetweenMeans.Line.Configure(ZENDEZO.Enums._ObjectNumType.One, 0, 0, Color.Black)
+            barChart.CheckedListBox098.Items.Add("")
+            barChart.CheckedListBox098.SelectedIndex = 0
+            GetType(ZENDEZO.BarChartFrm).GetMethod("OnLineItemChecked", flags).Invoke(barChart, New Object() {barChart.CheckedListBox098, EventArgs.Empty})
+            GetType(ZENDEZO.BarChartFrm).GetMethod("OnLineSettingChanged", flags).Invoke(barChart, New Object() {barChart.SplitButton14, EventArgs.Empty})
+            For i As Integer = 0 To windows.GetLength(0) - 1
+                Dim frm As Windows.Forms.Form = CType(windows(i, 0), Windows.Forms.Form)
+                Dim plotField As FieldInfo = frm.GetType().GetField(CStr(windows(i, 1)), flags)
+                Dim plot As ValueType = CType(plotField.GetValue(frm), ValueType)
+                Dim legend As LegendStructures.LegendType = CType(plot.GetType().GetField("Legend").GetValue(plot), LegendStructures.LegendType)
+                legend.Frame.Configure(ZENDEZO.Enums._ObjectNumType.One, 0, 0, Color.Black)
+                legend.Frame.Group(0).Style.Width = 3
+                plot.GetType().GetField("Legend").SetValue(plot, legend)
+                Dim data As LegendStructures.PlotDataType = CType(plot.GetType().GetField("PlotData").GetValue(plot), LegendStructures.PlotDataType)
+                data.InteriorFill.SolidColor = Color.Red
+                plot.GetType().GetField("PlotData").SetValue(plot, data)
+                plotField.SetValue(frm, plot)
+
+                Dim width As Integer = 0, colour As Color = Color.Empty
+                ProcedureRun.WithDialog(Of ZENDEZO.LineDefaultStyleFrm)(
+                    Sub() frm.GetType().GetMethod(CStr(windows(i, 2)), flags).Invoke(frm, New Object() {windows(i, 3), EventArgs.Empty}),
+                    Sub(editor)
+                        width = editor._lineGroups.Group(editor._lineGroups.Grp).Style.Width
+                        editor.Btn_Cancel.PerformClick()
+                    End Sub)
+                ' The fill editor asks for the colour through the colour dialog it opens over itself.
+                ProcedureRun.WithDialog(Of ZENDEZO.FillColorFrm)(
+                    Sub() frm.GetType().GetMethod(CStr(windows(i, 4)), flags).Invoke(frm, New Object() {windows(i, 5), EventArgs.Empty}),
+                    Sub(editor)
+                        colour = editor.Fill.SolidColor
+                        System.Windows.Forms.Application.OpenForms(System.Windows.Forms.Application.OpenForms.Count - 1).Close()
+                    End Sub,
+                    Function(editor) System.Windows.Forms.Application.OpenForms(System.Windows.Forms.Application.OpenForms.Count - 1) IsNot editor)
+                Assert.True(3 = width, frm.Name & " line editor")
+                Assert.True(Color.Red = colour, frm.Name & " fill editor")
+            Next
+        Finally
+            barChart.Dispose()
+            boxPlot.Dispose()
+        End Try
+    End Sub
+
 End Class
