@@ -43,10 +43,11 @@ Public Class PlotDialogTests
     End Sub
 
     ''' <summary>
-    ''' The bar chart's, box plot's, Bland-Altman plot's, violin plot's and 3D surface plot's
-    ''' extra-symbol button (the split button each window's load binds to ExtraSymbols.Group(1),
-    ''' beside the extra-symbol list): its window's custom button opens the symbol editor for the
-    ''' group picked in the list, and OK there gives that group the edited symbol.
+    ''' The bar chart's, box plot's, Bland-Altman plot's, violin plot's, 3D surface plot's and double
+    ''' dendrogram's extra-symbol button (the split button each window's load binds to
+    ''' ExtraSymbols.Group(1), beside the extra-symbol list): its window's custom button opens the
+    ''' symbol editor for the group picked in the list, and OK there gives that group the edited
+    ''' symbol; a symbol picked from the button goes to that group too.
     ''' </summary>
     <Fact>
     Public Sub ExtraSymbolButtonEditsTheListedGroupsSymbol()
@@ -61,7 +62,7 @@ Public Class PlotDialogTests
         Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
         ' Window, its plot settings, the step binding the button, the step filling the list (given
         ' group 2 to select) and the button.
-        Dim windows(,) As String = {{"BarChartFrm", "Chart", "InitSymbolButton", "FillExtraSymbolList", "SplitButton22"}, {"BoxPlotFrm", "_boxPlot", "ApplySymbolImage", "LoadSymbolGroups", "SplitButtonSlot29"}, {"BAPlotFrm", "_plot", "ApplySymbolImage", "FillRefGroupList", "SplitButton22Alt"}, {"ViolinPlotFrm", "_violinPlot", "SetSplitButtonSymbol", "BuildSymbolGroupCombo", "SplitButton58"}, {"SurfacePlot3DFrm", "SurfacePlot", "InitSymbolSplitButton", "PopulateGroupList", "SplitButtonSlot2"}}
+        Dim windows(,) As String = {{"BarChartFrm", "Chart", "InitSymbolButton", "FillExtraSymbolList", "SplitButton22"}, {"BoxPlotFrm", "_boxPlot", "ApplySymbolImage", "LoadSymbolGroups", "SplitButtonSlot29"}, {"BAPlotFrm", "_plot", "ApplySymbolImage", "FillRefGroupList", "SplitButton22Alt"}, {"ViolinPlotFrm", "_violinPlot", "SetSplitButtonSymbol", "BuildSymbolGroupCombo", "SplitButton58"}, {"SurfacePlot3DFrm", "SurfacePlot", "InitSymbolSplitButton", "PopulateGroupList", "SplitButtonSlot2"}, {"DblDendroFrm", "_dendroStructure", "ApplySymbolImage", "FillSymbolGroupList", "SplitButton54"}}
         For i As Integer = 0 To windows.GetLength(0) - 1
             Dim frm As Windows.Forms.Form = CType(Activator.CreateInstance(GetType(ZENDEZO.BarChartFrm).Assembly.GetType("ZENDEZO." & windows(i, 0))), Windows.Forms.Form)
             Try
@@ -90,6 +91,10 @@ Public Class PlotDialogTests
                 extra = CType(extraField.GetValue(plotField.GetValue(frm)), LegendStructures.SymbolGroupsStructure)
                 Assert.True(150.0F = extra.Group(2).PcntSize, windows(i, 0))
                 Assert.Equal(size1, extra.Group(1).PcntSize)
+                button.ShowWindow()
+                button.DDWT.Controls.OfType(Of Windows.Forms.Button)().First(Function(x) x.Tag IsNot Nothing AndAlso CInt(x.Tag) = 10).PerformClick()
+                extra = CType(extraField.GetValue(plotField.GetValue(frm)), LegendStructures.SymbolGroupsStructure)
+                Assert.True(GlobalSettings.DefaultPrintOptions.StandardSymbols(10).BorderColor = extra.Group(2).BorderColor, windows(i, 0) & " pick")
             Finally
                 frm.Dispose()
             End Try
@@ -130,8 +135,10 @@ Public Class PlotDialogTests
     ''' <summary>
     ''' The bar chart's and box plot's legend-frame line button and interior-fill button (the split
     ''' buttons each window's load binds to Legend.Frame and PlotData.InteriorFill): each one's custom
-    ''' button opens the line or fill editor on that element, in the bar chart also after a line was
-    ''' selected in the line list and a line style picked on the button of the line connecting the means.
+    ''' button opens the line or fill editor on that element, and a fill picked from the fill button's
+    ''' list goes to that fill; in the bar chart also after a line was selected in the line list and a
+    ''' line style picked on the buttons of the line connecting the means, the legend frame, the bar
+    ''' extension and the chart line, whose bar-extension button then edits its own line.
     ''' </summary>
     <Fact>
     Public Sub LineAndFillButtonsOpenTheEditorOnTheirElement()
@@ -144,9 +151,10 @@ Public Class PlotDialogTests
         Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
         Dim barChart As New ZENDEZO.BarChartFrm, boxPlot As New ZENDEZO.BoxPlotFrm
         Try
-            ' Window, its plot settings, the custom-button handlers of its line and fill buttons, and
-            ' those buttons.
-            Dim windows(,) As Object = {{barChart, "Chart", "ChartButton_Click", barChart.SplitButton13, "OnFillColorOpening", barChart.SplitButton12}, {boxPlot, "_boxPlot", "OnLineStyleButtonClick", boxPlot.ExportSplitButton, "OnFillPickerClick", boxPlot.SplitButton01}}
+            ' Window, its plot settings, the custom-button handlers of its line and fill buttons,
+            ' those buttons, and the fill button's pick handler.
+            Dim windows(,) As Object = {{barChart, "Chart", "ChartButton_Click", barChart.SplitButton13, "OnFillColorOpening", barChart.SplitButton12, "OnPatternSelected"}, {boxPlot, "_boxPlot", "OnLineStyleButtonClick", boxPlot.ExportSplitButton, "OnFillPickerClick", boxPlot.SplitButton01, "OnFillButtonClick"}}
+            barChart.Chart.Axis = New LegendStructures.AxisParmsType(3) {}
             barChart.Chart.NumLines = 1
             ReDim barChart.Chart.Line(1)
             barChart.Chart.Line(1).Line.Configure(ZENDEZO.Enums._ObjectNumType.One, 0, 0, Color.Black)
@@ -157,6 +165,19 @@ Public Class PlotDialogTests
             barChart.CheckedListBox098.SelectedIndex = 0
             GetType(ZENDEZO.BarChartFrm).GetMethod("OnLineItemChecked", flags).Invoke(barChart, New Object() {barChart.CheckedListBox098, EventArgs.Empty})
             GetType(ZENDEZO.BarChartFrm).GetMethod("OnLineSettingChanged", flags).Invoke(barChart, New Object() {barChart.SplitButton14, EventArgs.Empty})
+            For Each picked As RenlevoControls.SplitButton In New RenlevoControls.SplitButton() {barChart.SplitButton13, barChart.SplitButton24, barChart.SplitButton1}
+                GetType(ZENDEZO.BarChartFrm).GetMethod("OnLineSettingChanged", flags).Invoke(barChart, New Object() {picked, EventArgs.Empty})
+            Next
+            barChart.Chart.BarExtendLine.Line.Configure(ZENDEZO.Enums._ObjectNumType.One, 0, 0, Color.Black)
+            barChart.Chart.BarExtendLine.Line.Group(0).Style.Width = 3
+            Dim extendWidth As Integer = 0
+            ProcedureRun.WithDialog(Of ZENDEZO.LineDefaultStyleFrm)(
+                Sub() GetType(ZENDEZO.BarChartFrm).GetMethod("ChartButton_Click", flags).Invoke(barChart, New Object() {barChart.SplitButton24, EventArgs.Empty}),
+                Sub(editor)
+                    extendWidth = editor._lineGroups.Group(editor._lineGroups.Grp).Style.Width
+                    editor.Btn_Cancel.PerformClick()
+                End Sub)
+            Assert.True(3 = extendWidth, "BarChartFrm bar extend line editor")
             For i As Integer = 0 To windows.GetLength(0) - 1
                 Dim frm As Windows.Forms.Form = CType(windows(i, 0), Windows.Forms.Form)
                 Dim plotField As FieldInfo = frm.GetType().GetField(CStr(windows(i, 1)), flags)
@@ -187,6 +208,10 @@ Public Class PlotDialogTests
                     Function(editor) System.Windows.Forms.Application.OpenForms(System.Windows.Forms.Application.OpenForms.Count - 1) IsNot editor)
                 Assert.True(3 = width, frm.Name & " line editor")
                 Assert.True(Color.Red = colour, frm.Name & " fill editor")
+                CType(windows(i, 5), RenlevoControls.SplitButton).SelectedIndex = 0
+                frm.GetType().GetMethod(CStr(windows(i, 6)), flags).Invoke(frm, New Object() {windows(i, 5), EventArgs.Empty})
+                data = CType(plot.GetType().GetField("PlotData").GetValue(plotField.GetValue(frm)), LegendStructures.PlotDataType)
+                Assert.True(GlobalSettings.DefaultColorPalette.ColorSets(1).SolidColor = data.InteriorFill.SolidColor, frm.Name & " fill pick")
             Next
         Finally
             barChart.Dispose()
