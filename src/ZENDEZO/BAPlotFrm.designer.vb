@@ -584,8 +584,6 @@ Partial Public NotInheritable Class BAPlotFrm
     Friend WithEvents StopButtonAlt As RenlevoControls.ButtonNC
     Friend WithEvents SunLineColorBtn As RenlevoControls.SplitButton
     Friend WithEvents sunsplt As RenlevoControls.SplitButton
-    Friend WithEvents SymbolBtn As RenlevoControls.ButtonNC
-    Friend WithEvents SymbolCharacterDrop As RenlevoControls.ComboBoxNC
     Friend WithEvents TextBox1 As RenlevoControls.TextBoxNC
     Friend WithEvents TextBox10 As RenlevoControls.TextBoxNC
     Friend WithEvents TextBox12 As RenlevoControls.TextBoxNC
@@ -2943,8 +2941,6 @@ Partial Public NotInheritable Class BAPlotFrm
         Me.StopButtonAlt = New RenlevoControls.ButtonNC()
         Me.SunLineColorBtn = New RenlevoControls.SplitButton()
         Me.sunsplt = New RenlevoControls.SplitButton()
-        Me.SymbolBtn = New RenlevoControls.ButtonNC()
-        Me.SymbolCharacterDrop = New RenlevoControls.ComboBoxNC()
         Me.TextBox1 = New RenlevoControls.TextBoxNC()
         Me.TextBox10 = New RenlevoControls.TextBoxNC()
         Me.TextBox12 = New RenlevoControls.TextBoxNC()
@@ -5302,8 +5298,6 @@ Partial Public NotInheritable Class BAPlotFrm
         Me.tabPanel1.Controls.Add(Me.StopButtonAlt)
         Me.tabPanel1.Controls.Add(Me.SunLineColorBtn)
         Me.tabPanel1.Controls.Add(Me.sunsplt)
-        Me.tabPanel1.Controls.Add(Me.SymbolBtn)
-        Me.tabPanel1.Controls.Add(Me.SymbolCharacterDrop)
         Me.tabPanel1.Controls.Add(Me.TextBox1)
         Me.tabPanel1.Controls.Add(Me.TextBox10)
         Me.tabPanel1.Controls.Add(Me.TextBox12)
@@ -8001,8 +7995,6 @@ Partial Public NotInheritable Class BAPlotFrm
         Me.StopButtonAlt.Name = "StopButtonAlt"
         Me.SunLineColorBtn.Name = "SunLineColorBtn"
         Me.sunsplt.Name = "sunsplt"
-        Me.SymbolBtn.Name = "SymbolBtn"
-        Me.SymbolCharacterDrop.Name = "SymbolCharacterDrop"
         Me.TextBox1.Name = "TextBox1"
         Me.TextBox10.Name = "TextBox10"
         Me.TextBox12.Name = "TextBox12"

@@ -53,7 +53,6 @@ Partial Public NotInheritable Class BarChartFrm
     Friend WithEvents OkButton As RenlevoControls.ButtonNC
     Friend WithEvents HorizontalCheck As RenlevoControls.CheckBoxNC
     Friend WithEvents LegendCheck As RenlevoControls.CheckBoxNC
-    Friend WithEvents cboLine As RenlevoControls.ComboBoxNC
     Friend WithEvents RadioButtonNC4 As RenlevoControls.RadioButtonNC
     Friend WithEvents RadioButtonNC3 As RenlevoControls.RadioButtonNC
     Friend WithEvents RadioButtonNC2 As RenlevoControls.RadioButtonNC
@@ -681,55 +680,11 @@ Partial Public NotInheritable Class BarChartFrm
         SaveButton = value
     End Sub
 
-    Friend WithEvents cmdYEndSymbolLine As RenlevoControls.SplitButton
-    Friend WithEvents cmdXEndSymbolLine As RenlevoControls.SplitButton
-    Friend WithEvents cmdY2EndSymbolLine As RenlevoControls.SplitButton
-    Friend WithEvents cmdX2EndSymbolLine As RenlevoControls.SplitButton
-    Friend WithEvents cmdConnectLine As RenlevoControls.SplitButton
-    Friend WithEvents cmdYmajorline As RenlevoControls.SplitButton
-    Friend WithEvents cmdYminorline As RenlevoControls.SplitButton
-    Friend WithEvents cmdXmajorline As RenlevoControls.SplitButton
-    Friend WithEvents cmdXminorline As RenlevoControls.SplitButton
-    Friend WithEvents cmdBarExtendLine As RenlevoControls.SplitButton
-    Friend WithEvents cmdOrd1 As RenlevoControls.SplitButton
-    Friend WithEvents cmdOrd2 As RenlevoControls.SplitButton
-    Friend WithEvents cmdAbs1 As RenlevoControls.SplitButton
-    Friend WithEvents cmdAbs2 As RenlevoControls.SplitButton
-    Friend WithEvents cmdBackgrondFrameLine As RenlevoControls.SplitButton
-    Friend WithEvents cmdlegendline As RenlevoControls.SplitButton
-    Friend WithEvents cmdLine As RenlevoControls.SplitButton
-    Friend WithEvents cmdPlotAreaColor As RenlevoControls.SplitButton
-    Friend WithEvents cmdBackgroundColor As RenlevoControls.SplitButton
-    Friend WithEvents cmdlegendcolor As RenlevoControls.SplitButton
-    Friend WithEvents cmdExtraSymbolImage As RenlevoControls.SplitButton
-    Friend WithEvents cmdExtraSymbolSize As RenlevoControls.ComboBoxNC
 
     'NOTE: The following procedure is required by the Windows Form Designer
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me._components = New System.ComponentModel.Container()
-        Me.cmdYEndSymbolLine = New RenlevoControls.SplitButton()
-        Me.cmdXEndSymbolLine = New RenlevoControls.SplitButton()
-        Me.cmdY2EndSymbolLine = New RenlevoControls.SplitButton()
-        Me.cmdX2EndSymbolLine = New RenlevoControls.SplitButton()
-        Me.cmdConnectLine = New RenlevoControls.SplitButton()
-        Me.cmdYmajorline = New RenlevoControls.SplitButton()
-        Me.cmdYminorline = New RenlevoControls.SplitButton()
-        Me.cmdXmajorline = New RenlevoControls.SplitButton()
-        Me.cmdXminorline = New RenlevoControls.SplitButton()
-        Me.cmdBarExtendLine = New RenlevoControls.SplitButton()
-        Me.cmdOrd1 = New RenlevoControls.SplitButton()
-        Me.cmdOrd2 = New RenlevoControls.SplitButton()
-        Me.cmdAbs1 = New RenlevoControls.SplitButton()
-        Me.cmdAbs2 = New RenlevoControls.SplitButton()
-        Me.cmdBackgrondFrameLine = New RenlevoControls.SplitButton()
-        Me.cmdlegendline = New RenlevoControls.SplitButton()
-        Me.cmdLine = New RenlevoControls.SplitButton()
-        Me.cmdPlotAreaColor = New RenlevoControls.SplitButton()
-        Me.cmdBackgroundColor = New RenlevoControls.SplitButton()
-        Me.cmdlegendcolor = New RenlevoControls.SplitButton()
-        Me.cmdExtraSymbolImage = New RenlevoControls.SplitButton()
-        Me.cmdExtraSymbolSize = New RenlevoControls.ComboBoxNC()
         Me.btnGridBetweenX = New RenlevoControls.SplitButton()
         Me.btnGridMajorH = New RenlevoControls.SplitButton()
         Me.checkGridBetweenX = New RenlevoControls.CheckBoxNC()
@@ -1928,7 +1883,6 @@ Partial Public NotInheritable Class BarChartFrm
         Me._richTextBoxNotes = New System.Windows.Forms.RichTextBox()
         Me._menuFile = New System.Windows.Forms.ToolStripMenuItem()
         Me._menuFileNew = New System.Windows.Forms.ToolStripMenuItem()
-        Me.cboLine = New RenlevoControls.ComboBoxNC()
         Me.RadioButtonNC4 = New RenlevoControls.RadioButtonNC()
         Me.RadioButtonNC3 = New RenlevoControls.RadioButtonNC()
         Me.RadioButtonNC2 = New RenlevoControls.RadioButtonNC()
@@ -2322,28 +2276,6 @@ Partial Public NotInheritable Class BarChartFrm
         Me.TabPage34 = New System.Windows.Forms.TabPage()
         Me.FifthHeadingLine = New RenlevoControls.HeadingLine()
         Me.SuspendLayout()
-        Me.cmdYEndSymbolLine.Name = "cmdYEndSymbolLine"
-        Me.cmdXEndSymbolLine.Name = "cmdXEndSymbolLine"
-        Me.cmdY2EndSymbolLine.Name = "cmdY2EndSymbolLine"
-        Me.cmdX2EndSymbolLine.Name = "cmdX2EndSymbolLine"
-        Me.cmdConnectLine.Name = "cmdConnectLine"
-        Me.cmdYmajorline.Name = "cmdYmajorline"
-        Me.cmdYminorline.Name = "cmdYminorline"
-        Me.cmdXmajorline.Name = "cmdXmajorline"
-        Me.cmdXminorline.Name = "cmdXminorline"
-        Me.cmdBarExtendLine.Name = "cmdBarExtendLine"
-        Me.cmdOrd1.Name = "cmdOrd1"
-        Me.cmdOrd2.Name = "cmdOrd2"
-        Me.cmdAbs1.Name = "cmdAbs1"
-        Me.cmdAbs2.Name = "cmdAbs2"
-        Me.cmdBackgrondFrameLine.Name = "cmdBackgrondFrameLine"
-        Me.cmdlegendline.Name = "cmdlegendline"
-        Me.cmdLine.Name = "cmdLine"
-        Me.cmdPlotAreaColor.Name = "cmdPlotAreaColor"
-        Me.cmdBackgroundColor.Name = "cmdBackgroundColor"
-        Me.cmdlegendcolor.Name = "cmdlegendcolor"
-        Me.cmdExtraSymbolImage.Name = "cmdExtraSymbolImage"
-        Me.cmdExtraSymbolSize.Name = "cmdExtraSymbolSize"
         Me.btnGridBetweenX.Name = "btnGridBetweenX"
         Me.btnGridMajorH.Name = "btnGridMajorH"
         Me.checkGridBetweenX.Name = "checkGridBetweenX"
@@ -3541,7 +3473,6 @@ Partial Public NotInheritable Class BarChartFrm
         Me._richTextBoxNotes.Name = "_richTextBoxNotes"
         Me._menuFile.Name = "_menuFile"
         Me._menuFileNew.Name = "_menuFileNew"
-        Me.cboLine.Name = "cboLine"
         Me.RadioButtonNC4.Name = "RadioButtonNC4"
         Me.RadioButtonNC3.Name = "RadioButtonNC3"
         Me.RadioButtonNC2.Name = "RadioButtonNC2"
@@ -5116,7 +5047,6 @@ Partial Public NotInheritable Class BarChartFrm
         Me.Controls.Add(Me._btnDetach)
         Me.Controls.Add(Me._dropDownLegendShowGroups)
         Me.Controls.Add(Me._richTextBoxNotes)
-        Me.Controls.Add(Me.cboLine)
         Me.Controls.Add(Me.RadioButtonNC4)
         Me.Controls.Add(Me.RadioButtonNC3)
         Me.Controls.Add(Me.RadioButtonNC2)
@@ -5504,28 +5434,6 @@ Partial Public NotInheritable Class BarChartFrm
         Me.Controls.Add(Me.EighthPanel)
         Me.Controls.Add(Me.ButtonOrange1)
         Me.Controls.Add(Me.FifthHeadingLine)
-        Me.Controls.Add(Me.cmdYEndSymbolLine)
-        Me.Controls.Add(Me.cmdXEndSymbolLine)
-        Me.Controls.Add(Me.cmdY2EndSymbolLine)
-        Me.Controls.Add(Me.cmdX2EndSymbolLine)
-        Me.Controls.Add(Me.cmdConnectLine)
-        Me.Controls.Add(Me.cmdYmajorline)
-        Me.Controls.Add(Me.cmdYminorline)
-        Me.Controls.Add(Me.cmdXmajorline)
-        Me.Controls.Add(Me.cmdXminorline)
-        Me.Controls.Add(Me.cmdBarExtendLine)
-        Me.Controls.Add(Me.cmdOrd1)
-        Me.Controls.Add(Me.cmdOrd2)
-        Me.Controls.Add(Me.cmdAbs1)
-        Me.Controls.Add(Me.cmdAbs2)
-        Me.Controls.Add(Me.cmdBackgrondFrameLine)
-        Me.Controls.Add(Me.cmdlegendline)
-        Me.Controls.Add(Me.cmdLine)
-        Me.Controls.Add(Me.cmdPlotAreaColor)
-        Me.Controls.Add(Me.cmdBackgroundColor)
-        Me.Controls.Add(Me.cmdlegendcolor)
-        Me.Controls.Add(Me.cmdExtraSymbolImage)
-        Me.Controls.Add(Me.cmdExtraSymbolSize)
         Me.Name = "BarChartFrm"
         Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File, Me.FourthMenuItem})
         Me.Menu_File.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Menu_File_New, Me.Menu_File_Load, Me.Menu_File_Save, Me.Menu_File_OK, Me.Menu_File_Cancel})

@@ -40,10 +40,6 @@ Partial Class BoxPlotFrm
 
 #End Region
 
-    Friend WithEvents AxisLineSB0 As RenlevoControls.SplitButton
-    Friend WithEvents AxisLineSB1 As RenlevoControls.SplitButton
-    Friend WithEvents AxisLineSB2 As RenlevoControls.SplitButton
-    Friend WithEvents AxisLineSB3 As RenlevoControls.SplitButton
     Friend WithEvents Button As RenlevoControls.ButtonNC
     Friend WithEvents Button01 As RenlevoControls.ButtonNC
     Friend WithEvents Button02 As RenlevoControls.ButtonNC
@@ -320,7 +316,6 @@ Partial Class BoxPlotFrm
     Friend WithEvents CheckedListBox50 As System.Windows.Forms.CheckedListBox
     Friend WithEvents CheckedListBoxControl58 As System.Windows.Forms.CheckedListBox
     Friend WithEvents CheckReverseSubgroupOrder As RenlevoControls.CheckBoxNC
-    Friend WithEvents cmboSeries As RenlevoControls.ComboBoxNC
     Friend WithEvents ComboBox03 As RenlevoControls.ComboBoxNC
     Friend WithEvents ComboBox04 As RenlevoControls.ComboBoxNC
     Friend WithEvents ComboBox05 As RenlevoControls.ComboBoxNC
@@ -387,18 +382,6 @@ Partial Class BoxPlotFrm
     Friend WithEvents ComboBoxSlot88 As RenlevoControls.ComboBoxNC
     Friend WithEvents ComboBoxSlot92 As RenlevoControls.ComboBoxNC
     Friend WithEvents ComboBoxSlot96 As RenlevoControls.ComboBoxNC
-    Friend WithEvents ConnectBetweenBoxMeanSB As RenlevoControls.SplitButton
-    Friend WithEvents ConnectBetweenBoxSB0 As RenlevoControls.SplitButton
-    Friend WithEvents ConnectBetweenBoxSB1 As RenlevoControls.SplitButton
-    Friend WithEvents ConnectBetweenBoxSB50 As RenlevoControls.SplitButton
-    Friend WithEvents GridCB1 As RenlevoControls.SplitButton
-    Friend WithEvents GridCB2 As RenlevoControls.SplitButton
-    Friend WithEvents GridCB3 As RenlevoControls.SplitButton
-    Friend WithEvents GridCB4 As RenlevoControls.SplitButton
-    Friend WithEvents GridLine0SB2 As RenlevoControls.SplitButton
-    Friend WithEvents GridLine0SB3 As RenlevoControls.SplitButton
-    Friend WithEvents GridLine1SB0 As RenlevoControls.SplitButton
-    Friend WithEvents GridLine1SB1 As RenlevoControls.SplitButton
     Friend WithEvents GroupComboBox2 As RenlevoControls.ComboBoxNC
     Friend WithEvents HeadingLine51 As RenlevoControls.HeadingLine
     Friend WithEvents HeadingUnderlineSlot33 As RenlevoControls.HeadingUnderline
@@ -419,10 +402,6 @@ Partial Class BoxPlotFrm
     Friend WithEvents LabelSlot62 As RenlevoControls.LabelNC
     Friend WithEvents LabelSlot7 As RenlevoControls.LabelNC
     Friend WithEvents LabelSlot94 As RenlevoControls.LabelNC
-    Friend WithEvents LegendBdrSB As RenlevoControls.SplitButton
-    Friend WithEvents LegendBkgdSB As RenlevoControls.SplitButton
-    Friend WithEvents LineSB As RenlevoControls.SplitButton
-    Friend WithEvents LineTypeSB0 As RenlevoControls.SplitButton
     Friend WithEvents ListBox1 As RenlevoControls.ListBoxNC
     Friend WithEvents ListBox2 As RenlevoControls.ListBoxNC
     Friend WithEvents Panel012 As RenlevoControls.PanelNC
@@ -492,8 +471,6 @@ Partial Class BoxPlotFrm
     Friend WithEvents PanelSlot7 As RenlevoControls.PanelNC
     Friend WithEvents PanelSlot82 As RenlevoControls.PanelNC
     Friend WithEvents PanelSlot9 As RenlevoControls.PanelNC
-    Friend WithEvents PgBgndFillSB As RenlevoControls.SplitButton
-    Friend WithEvents PgBgndSB As RenlevoControls.SplitButton
     Friend WithEvents RadioButton01 As RenlevoControls.RadioButtonNC
     Friend WithEvents RadioButton02 As RenlevoControls.RadioButtonNC
     Friend WithEvents RadioButton03 As RenlevoControls.RadioButtonNC
@@ -605,8 +582,6 @@ Partial Class BoxPlotFrm
     Friend WithEvents SplitButton9 As RenlevoControls.SplitButton
     Friend WithEvents SplitButtonControl30 As RenlevoControls.SplitButton
     Friend WithEvents SplitButtonSlot29 As RenlevoControls.SplitButton
-    Friend WithEvents SymbolComboCmb As RenlevoControls.ComboBoxNC
-    Friend WithEvents SymbolInteriorSB0 As RenlevoControls.SplitButton
     Friend WithEvents TabPage12 As System.Windows.Forms.TabPage
     Friend WithEvents TextBox1 As RenlevoControls.TextBoxNC
     Friend WithEvents TextBox19 As RenlevoControls.TextBoxNC
@@ -627,7 +602,6 @@ Partial Class BoxPlotFrm
     Friend WithEvents TextBoxSlot25 As RenlevoControls.TextBoxNC
     Friend WithEvents TextBoxSlot47 As RenlevoControls.TextBoxNC
     Friend WithEvents TextBoxSlot51 As RenlevoControls.TextBoxNC
-    Friend WithEvents VariableLinesCmb As RenlevoControls.ComboBoxNC
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
@@ -745,10 +719,6 @@ Partial Class BoxPlotFrm
         Me.AboutMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ApplyButton = New RenlevoControls.ButtonNC()
         Me.AxisLabel = New RenlevoControls.LabelNC()
-        Me.AxisLineSB0 = New RenlevoControls.SplitButton()
-        Me.AxisLineSB1 = New RenlevoControls.SplitButton()
-        Me.AxisLineSB2 = New RenlevoControls.SplitButton()
-        Me.AxisLineSB3 = New RenlevoControls.SplitButton()
         Me.AxisPanel = New RenlevoControls.PanelNC()
         Me.AxisTitlePanel = New RenlevoControls.PanelLabelTop()
         Me.BlueBorderPanel = New RenlevoControls.PanelBlueBorder()
@@ -1642,7 +1612,6 @@ Partial Class BoxPlotFrm
         Me.checkVLabCustomWidth = New RenlevoControls.CheckBoxNC()
         Me.CloseButton = New RenlevoControls.ButtonNC()
         Me.CloseButton2 = New RenlevoControls.ButtonOrange()
-        Me.cmboSeries = New RenlevoControls.ComboBoxNC()
         Me.Combo_BinInterval = New RenlevoControls.ComboBoxNC()
         Me.Combo_BottomLabel = New RenlevoControls.ComboBoxNC()
         Me.Combo_ErrorBarConfLevel = New RenlevoControls.ComboBoxNC()
@@ -1808,10 +1777,6 @@ Partial Class BoxPlotFrm
         Me.comboTLabelColorSource = New RenlevoControls.ComboBoxNC()
         Me.comboTopLabel = New RenlevoControls.ComboBoxNC()
         Me.comboVLabelWidthSource = New RenlevoControls.ComboBoxNC()
-        Me.ConnectBetweenBoxMeanSB = New RenlevoControls.SplitButton()
-        Me.ConnectBetweenBoxSB0 = New RenlevoControls.SplitButton()
-        Me.ConnectBetweenBoxSB1 = New RenlevoControls.SplitButton()
-        Me.ConnectBetweenBoxSB50 = New RenlevoControls.SplitButton()
         Me.ContentPanel = New RenlevoControls.PanelNC()
         Me.ContentSplit = New System.Windows.Forms.SplitContainer()
         Me.ContentSplitter = New System.Windows.Forms.SplitContainer()
@@ -1886,14 +1851,6 @@ Partial Class BoxPlotFrm
         Me.FooterPanel2 = New RenlevoControls.PanelLabelTop()
         Me.FormBackPanel = New RenlevoControls.PanelFormBack()
         Me.FourthMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.GridCB1 = New RenlevoControls.SplitButton()
-        Me.GridCB2 = New RenlevoControls.SplitButton()
-        Me.GridCB3 = New RenlevoControls.SplitButton()
-        Me.GridCB4 = New RenlevoControls.SplitButton()
-        Me.GridLine0SB2 = New RenlevoControls.SplitButton()
-        Me.GridLine0SB3 = New RenlevoControls.SplitButton()
-        Me.GridLine1SB0 = New RenlevoControls.SplitButton()
-        Me.GridLine1SB1 = New RenlevoControls.SplitButton()
         Me.GroupComboBox = New RenlevoControls.ComboBoxNC()
         Me.GroupComboBox2 = New RenlevoControls.ComboBoxNC()
         Me.HeaderBandPanel = New RenlevoControls.PanelBlueTop()
@@ -2319,13 +2276,9 @@ Partial Class BoxPlotFrm
         Me.LabelThree = New RenlevoControls.LabelNC()
         Me.LabelTwo = New RenlevoControls.LabelNC()
         Me.labelYCenter = New RenlevoControls.LabelNC()
-        Me.LegendBdrSB = New RenlevoControls.SplitButton()
-        Me.LegendBkgdSB = New RenlevoControls.SplitButton()
         Me.LegendCheckBox = New RenlevoControls.CheckBoxNC()
         Me.LegendPanel = New RenlevoControls.PanelNC()
         Me.LegendTab = New System.Windows.Forms.TabPage()
-        Me.LineSB = New RenlevoControls.SplitButton()
-        Me.LineTypeSB0 = New RenlevoControls.SplitButton()
         Me.ListBox1 = New RenlevoControls.ListBoxNC()
         Me.ListBox2 = New RenlevoControls.ListBoxNC()
         Me.ListBox_Comment = New System.Windows.Forms.CheckedListBox()
@@ -2704,8 +2657,6 @@ Partial Class BoxPlotFrm
         Me.PanelThree = New RenlevoControls.PanelNC()
         Me.PanelTwo = New RenlevoControls.PanelNC()
         Me.panelWhiskerBelowMedian = New RenlevoControls.PanelNC()
-        Me.PgBgndFillSB = New RenlevoControls.SplitButton()
-        Me.PgBgndSB = New RenlevoControls.SplitButton()
         Me.PicBox = New RenlevoControls.PictureBoxNC()
         Me.PlotPanel = New RenlevoControls.PanelNC()
         Me.PrecisionSpin = New RenlevoControls.SpinBoxNC()
@@ -3145,8 +3096,6 @@ Partial Class BoxPlotFrm
         Me.SubtitlePanel = New RenlevoControls.PanelLabelTop()
         Me.SummaryPanel = New RenlevoControls.PanelNC()
         Me.SummaryTab = New System.Windows.Forms.TabPage()
-        Me.SymbolComboCmb = New RenlevoControls.ComboBoxNC()
-        Me.SymbolInteriorSB0 = New RenlevoControls.SplitButton()
         Me.tabButton1 = New RenlevoControls.ButtonOrange()
         Me.tabButton11 = New RenlevoControls.ButtonOrange()
         Me.tabButton15 = New RenlevoControls.ButtonOrange()
@@ -3340,7 +3289,6 @@ Partial Class BoxPlotFrm
         Me.TSM2_9 = New System.Windows.Forms.ToolStripMenuItem()
         Me.ValuePanel = New RenlevoControls.PanelLabelTop()
         Me.VariableComboBox = New RenlevoControls.ComboBoxNC()
-        Me.VariableLinesCmb = New RenlevoControls.ComboBoxNC()
         Me.WhiskerSpin = New RenlevoControls.SpinBoxNC()
         Me.WhiskerSpinBox = New RenlevoControls.SpinBoxNC()
         Me.WidthSpin = New RenlevoControls.SpinBoxNC()
@@ -3464,10 +3412,6 @@ Partial Class BoxPlotFrm
         Me.AboutMenuItem.Name = "AboutMenuItem"
         Me.ApplyButton.Name = "ApplyButton"
         Me.AxisLabel.Name = "AxisLabel"
-        Me.AxisLineSB0.Name = "AxisLineSB0"
-        Me.AxisLineSB1.Name = "AxisLineSB1"
-        Me.AxisLineSB2.Name = "AxisLineSB2"
-        Me.AxisLineSB3.Name = "AxisLineSB3"
         Me.AxisPanel.Name = "AxisPanel"
         Me.AxisTitlePanel.Name = "AxisTitlePanel"
         Me.BlueBorderPanel.Name = "BlueBorderPanel"
@@ -4361,7 +4305,6 @@ Partial Class BoxPlotFrm
         Me.checkVLabCustomWidth.Name = "checkVLabCustomWidth"
         Me.CloseButton.Name = "CloseButton"
         Me.CloseButton2.Name = "CloseButton2"
-        Me.cmboSeries.Name = "cmboSeries"
         Me.Combo_BinInterval.Name = "Combo_BinInterval"
         Me.Combo_BottomLabel.Name = "Combo_BottomLabel"
         Me.Combo_ErrorBarConfLevel.Name = "Combo_ErrorBarConfLevel"
@@ -4527,10 +4470,6 @@ Partial Class BoxPlotFrm
         Me.comboTLabelColorSource.Name = "comboTLabelColorSource"
         Me.comboTopLabel.Name = "comboTopLabel"
         Me.comboVLabelWidthSource.Name = "comboVLabelWidthSource"
-        Me.ConnectBetweenBoxMeanSB.Name = "ConnectBetweenBoxMeanSB"
-        Me.ConnectBetweenBoxSB0.Name = "ConnectBetweenBoxSB0"
-        Me.ConnectBetweenBoxSB1.Name = "ConnectBetweenBoxSB1"
-        Me.ConnectBetweenBoxSB50.Name = "ConnectBetweenBoxSB50"
         Me.ContentPanel.Name = "ContentPanel"
         Me.ContentSplit.Name = "ContentSplit"
         Me.ContentSplitter.Name = "ContentSplitter"
@@ -4605,14 +4544,6 @@ Partial Class BoxPlotFrm
         Me.FooterPanel2.Name = "FooterPanel2"
         Me.FormBackPanel.Name = "FormBackPanel"
         Me.FourthMenuItem.Name = "FourthMenuItem"
-        Me.GridCB1.Name = "GridCB1"
-        Me.GridCB2.Name = "GridCB2"
-        Me.GridCB3.Name = "GridCB3"
-        Me.GridCB4.Name = "GridCB4"
-        Me.GridLine0SB2.Name = "GridLine0SB2"
-        Me.GridLine0SB3.Name = "GridLine0SB3"
-        Me.GridLine1SB0.Name = "GridLine1SB0"
-        Me.GridLine1SB1.Name = "GridLine1SB1"
         Me.GroupComboBox.Name = "GroupComboBox"
         Me.GroupComboBox2.Name = "GroupComboBox2"
         Me.HeaderBandPanel.Name = "HeaderBandPanel"
@@ -5037,13 +4968,9 @@ Partial Class BoxPlotFrm
         Me.LabelThree.Name = "LabelThree"
         Me.LabelTwo.Name = "LabelTwo"
         Me.labelYCenter.Name = "labelYCenter"
-        Me.LegendBdrSB.Name = "LegendBdrSB"
-        Me.LegendBkgdSB.Name = "LegendBkgdSB"
         Me.LegendCheckBox.Name = "LegendCheckBox"
         Me.LegendPanel.Name = "LegendPanel"
         Me.LegendTab.Name = "LegendTab"
-        Me.LineSB.Name = "LineSB"
-        Me.LineTypeSB0.Name = "LineTypeSB0"
         Me.ListBox1.Name = "ListBox1"
         Me.ListBox2.Name = "ListBox2"
         Me.ListBox_Comment.Name = "ListBox_Comment"
@@ -5422,8 +5349,6 @@ Partial Class BoxPlotFrm
         Me.PanelThree.Name = "PanelThree"
         Me.PanelTwo.Name = "PanelTwo"
         Me.panelWhiskerBelowMedian.Name = "panelWhiskerBelowMedian"
-        Me.PgBgndFillSB.Name = "PgBgndFillSB"
-        Me.PgBgndSB.Name = "PgBgndSB"
         Me.PicBox.Name = "PicBox"
         Me.PlotPanel.Name = "PlotPanel"
         Me.PrecisionSpin.Name = "PrecisionSpin"
@@ -5861,8 +5786,6 @@ Partial Class BoxPlotFrm
         Me.SubtitlePanel.Name = "SubtitlePanel"
         Me.SummaryPanel.Name = "SummaryPanel"
         Me.SummaryTab.Name = "SummaryTab"
-        Me.SymbolComboCmb.Name = "SymbolComboCmb"
-        Me.SymbolInteriorSB0.Name = "SymbolInteriorSB0"
         Me.tabButton1.Name = "tabButton1"
         Me.tabButton11.Name = "tabButton11"
         Me.tabButton15.Name = "tabButton15"
@@ -6053,7 +5976,6 @@ Partial Class BoxPlotFrm
         Me.TSM2_9.Name = "TSM2_9"
         Me.ValuePanel.Name = "ValuePanel"
         Me.VariableComboBox.Name = "VariableComboBox"
-        Me.VariableLinesCmb.Name = "VariableLinesCmb"
         Me.WhiskerSpin.Name = "WhiskerSpin"
         Me.WhiskerSpinBox.Name = "WhiskerSpinBox"
         Me.WidthSpin.Name = "WidthSpin"

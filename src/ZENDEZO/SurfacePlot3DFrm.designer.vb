@@ -93,7 +93,6 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
     Friend WithEvents Axis5MinorLineButton As RenlevoControls.SplitButton
     Friend WithEvents BarRadio As RenlevoControls.RadioButtonNC
     Friend WithEvents btnDataSymbols As RenlevoControls.ButtonNC
-    Friend WithEvents btnExtraDataSymbols As RenlevoControls.ButtonNC
     Friend WithEvents btnLegendEdge As RenlevoControls.ButtonNC
     Friend WithEvents btnLegendFill As RenlevoControls.ButtonNC
     Friend WithEvents btnPlotRegionEdge As RenlevoControls.ButtonNC
@@ -377,14 +376,11 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
     Friend WithEvents txtLineValueY1 As RenlevoControls.TextBoxNC
     Friend WithEvents txtLineValueY2 As RenlevoControls.TextBoxNC
     Friend WithEvents btnLineValueEdge As RenlevoControls.SplitButton
-    Friend WithEvents cmbExtraSymbolIndex As RenlevoControls.ComboBoxNC
     Friend WithEvents ZMinControl As RenlevoControls.ComboBoxNC
     Friend WithEvents ZMinFormatControl As RenlevoControls.ComboBoxNC
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.cmbExtraSymbolIndex = New RenlevoControls.ComboBoxNC()
-        Me.cmbExtraSymbolIndex.Name = "cmbExtraSymbolIndex"
         Me.ZMinControl = New RenlevoControls.ComboBoxNC()
         Me.ZMinControl.Name = "ZMinControl"
         Me.ZMinFormatControl = New RenlevoControls.ComboBoxNC()
@@ -624,7 +620,6 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         Me.Btn_ZFrontRefLabFormat = New RenlevoControls.ButtonNC()
         Me.Btn_ZFrontRefLabShift = New RenlevoControls.ButtonNC()
         Me.btnDataSymbols = New RenlevoControls.ButtonNC()
-        Me.btnExtraDataSymbols = New RenlevoControls.ButtonNC()
         Me.btnLegendEdge = New RenlevoControls.ButtonNC()
         Me.btnLegendFill = New RenlevoControls.ButtonNC()
         Me.btnPlotRegionEdge = New RenlevoControls.ButtonNC()
@@ -2398,7 +2393,6 @@ Partial Public NotInheritable Class SurfacePlot3DFrm
         Me.Btn_ZFrontRefLabFormat.Name = "Btn_ZFrontRefLabFormat"
         Me.Btn_ZFrontRefLabShift.Name = "Btn_ZFrontRefLabShift"
         Me.btnDataSymbols.Name = "btnDataSymbols"
-        Me.btnExtraDataSymbols.Name = "btnExtraDataSymbols"
         Me.btnLegendEdge.Name = "btnLegendEdge"
         Me.btnLegendFill.Name = "btnLegendFill"
         Me.btnPlotRegionEdge.Name = "btnPlotRegionEdge"

@@ -401,8 +401,6 @@ Partial Class ViolinPlotFrm
     Friend WithEvents EighteenthRadioButton As RenlevoControls.RadioButtonNC
     Friend WithEvents EighthRadioButton As RenlevoControls.RadioButtonNC
     Friend WithEvents EleventhRadioButton As RenlevoControls.RadioButtonNC
-    Friend WithEvents ExtraSymbolGroupCombo As RenlevoControls.ComboBoxNC
-    Friend WithEvents ExtraSymbolsColorsSplitBut As RenlevoControls.SplitButton
     Friend WithEvents FifteenthRadioButton As RenlevoControls.RadioButtonNC
     Friend WithEvents FifthRadioButton As RenlevoControls.RadioButtonNC
     Friend WithEvents FirstAxisGridMajorButton As RenlevoControls.SplitButton
@@ -2072,8 +2070,6 @@ Partial Class ViolinPlotFrm
         Me.ExportDataMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ExportImageMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ExportSplitButton = New RenlevoControls.SplitButton()
-        Me.ExtraSymbolGroupCombo = New RenlevoControls.ComboBoxNC()
-        Me.ExtraSymbolsColorsSplitBut = New RenlevoControls.SplitButton()
         Me.FifteenthRadioButton = New RenlevoControls.RadioButtonNC()
         Me.FifthRadioButton = New RenlevoControls.RadioButtonNC()
         Me.FirstAxisGridMajorButton = New RenlevoControls.SplitButton()
@@ -4699,8 +4695,6 @@ Partial Class ViolinPlotFrm
         Me.ExportDataMenuItem.Name = "ExportDataMenuItem"
         Me.ExportImageMenuItem.Name = "ExportImageMenuItem"
         Me.ExportSplitButton.Name = "ExportSplitButton"
-        Me.ExtraSymbolGroupCombo.Name = "ExtraSymbolGroupCombo"
-        Me.ExtraSymbolsColorsSplitBut.Name = "ExtraSymbolsColorsSplitBut"
         Me.FifteenthRadioButton.Name = "FifteenthRadioButton"
         Me.FifthRadioButton.Name = "FifthRadioButton"
         Me.FirstAxisGridMajorButton.Name = "FirstAxisGridMajorButton"
