@@ -25,7 +25,7 @@ Partial Public NotInheritable Class TransformEditFrm
 		' formula stays empty when checked.
 		If NewInfo.Transform <> "" Then
 			If CType(VisibleCheckBox, CheckBox).Checked Then
-				NewInfo.Transform = "Z " & NewInfo.Transform
+				NewInfo.Transform = Reporting.StringTable.ReadString(201028) & NewInfo.Transform
 			End If
 		End If
 
