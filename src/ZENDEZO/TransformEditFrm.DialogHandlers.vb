@@ -47,10 +47,10 @@ Partial Public NotInheritable Class TransformEditFrm
                     vEntry.Mode = AppEnums.LoadMode.[Partial]
                     ' The marker is put back in front of the formula when the checkbox is ticked,
                     ' so the caller gets the same form that was stripped on entry.
-                    vEntry.Expression = If(CType(CheckBox_Missing, CheckBox).Checked, StringTable.ReadString(201028), "") & cTextBox_Value.Text
+                    vEntry.Expression = If(CType(VisibleCheckBox, CheckBox).Checked, StringTable.ReadString(201028), "") & cTextBox_Value.Text
                 ElseIf CanInsertVariable Then
                     vEntry.Mode = AppEnums.LoadMode.Full
-                    vEntry.Expression = If(CType(CheckBox_Missing, CheckBox).Checked, StringTable.ReadString(201028), "") & cTextBox_Value.Text
+                    vEntry.Expression = If(CType(VisibleCheckBox, CheckBox).Checked, StringTable.ReadString(201028), "") & cTextBox_Value.Text
                 Else
                     vEntry.Mode = AppEnums.LoadMode.[Default]
                 End If
