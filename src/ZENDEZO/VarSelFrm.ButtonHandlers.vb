@@ -74,7 +74,7 @@ Partial Public NotInheritable Class VarSelFrm
         ' The same slot indexes SuffixTexts below, and the shown number is this column plus one.
         Dim iIndex As Integer = Array.IndexOf(ItemKeys, sText) - 1
         iColIndex = GetTopItemIndex(SecondaryListBox)
-        bSelected = (String.Compare(e.State.ToString, DrawItemState.Selected.ToString) > 0)
+        bSelected = ((e.State And DrawItemState.Selected) = DrawItemState.Selected)
         Dim sngWidth As Single
         Dim sngLeft As Single
         Dim sName As String

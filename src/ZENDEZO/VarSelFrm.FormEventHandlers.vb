@@ -200,7 +200,7 @@ Partial Public NotInheritable Class VarSelFrm
 		tmpColumn = GetTopItemIndex(SelectionListBox)
 
 		'Check if the item is selected
-		blfound = String.Compare(eventArgs.State.ToString, DrawItemState.Selected.ToString) > 0
+		blfound = (eventArgs.State And DrawItemState.Selected) = DrawItemState.Selected
 
 		Dim theLeft, offset As Single
 		Dim tmpStrippedString, tmpRowHeaderString As String

@@ -124,6 +124,46 @@ Public Class DataDialogsTests
     End Sub
 
     ''' <summary>
+    ''' The variable dialog's lists keep its sheet on the variables they select when they repaint
+    ''' without the focus, which Mono paints with the Selected state alone: X1, picked in the
+    ''' available list with its sheet column selected (as the focused list's paint does), keeps the
+    ''' column; X2, moved with X3 and picked in the selected list, gets its column. A paint that stops
+    ''' at the blank icon leaves the list hidden, so each list is shown before it repaints.
+    ''' </summary>
+    <Fact>
+    Public Sub VariableDialogsListsKeepTheSheetOnTheirSelectedRowsWithoutTheFocus()
+        Dim grd As ZENDEZO.GrdFrm = ProcedureRun.NewDataFile()
+        Dim chosen As String = ""
+        Dim keptX1, selectedX2 As Boolean
+        ProcedureRun.WithDialog(Of ZENDEZO.VarSelFrm)(
+            Sub() ZENDEZO.VarSelFrm.PromptForVariable(chosen, True, False, "", "", grd),
+            Sub(dialog)
+                Dim sheet As FarPoint.Win.Spread.Model.DefaultSheetSelectionModel = dialog.SelectionSheet.Models.Selection
+                dialog.SelectionListBox.SetSelected(0, True)
+                ProcDataHelpers.SelectSheetRange(dialog.SelectionSheet, -1, 0, -1, 1)
+                dialog.SelectionListBox.Visible = True
+                dialog.SelectionListBox.Refresh()
+                keptX1 = sheet.IsSelected(0, 0)
+                dialog.SelectionListBox.ClearSelected()
+                For Each row As Integer In {1, 2}
+                    dialog.SelectionListBox.SetSelected(row, True)
+                Next
+                dialog.CloseButton.PerformClick()
+                dialog.SecondaryListBox.ClearSelected()
+                sheet.ClearSelection()
+                dialog.SecondaryListBox.SetSelected(0, True)
+                dialog.SecondaryListBox.Visible = True
+                dialog.SecondaryListBox.Refresh()
+                selectedX2 = sheet.IsSelected(0, 1)
+                dialog.PrimaryButton.PerformClick()
+            End Sub,
+            Function(dialog) dialog.SelectionListBox.Items.Count > 0)
+
+        Assert.True(keptX1, "X1's column after the available list's repaint")
+        Assert.True(selectedX2, "X2's column after the selected list's repaint")
+    End Sub
+
+    ''' <summary>
     ''' Data > Value Labels > List Manager (ValueLabelFrm in its list mode) over a data file with the
     ''' lists Sex and Grade: picking Grade shows its value and label in the grid; the copy button adds
     ''' a numbered copy of it to the list and to the file's lists, and the delete button, answered Yes,
