@@ -189,7 +189,7 @@ Partial Friend NotInheritable Class CorrelationAnalysis
         For index = 1 To numVars
             eigenValue = eigenValues(index)
             ' Entries equal to -1.7E+308 are skipped, and so are negative eigenvalues: neither
-            ' adds to eigenSum or logSum.
+            ' adds to eigenSum or logSum, and a negative or zero one sets allPositive to 0.
             If eigenValue = -1.7E+308 Then
                 'do nothing
             ElseIf eigenValue > 0 Then
@@ -206,6 +206,8 @@ Partial Friend NotInheritable Class CorrelationAnalysis
                 Else
                     allPositive = 0
                 End If
+            Else
+                allPositive = 0
             End If
         Next
 
