@@ -618,6 +618,8 @@ Namespace Reporting
                                           lineX1 = CInt(lineX1 + (plot.Legend.Entry(plot.Legend.EntryId).SymbolSpace - segmentWidth) / 2)
                                           lineX2 = lineX1 + segmentWidth
 
+                                          AxisHelper.DrawGroupedSegment(0, lineX1, lineY1, lineX2, lineY2, lineEntry.Line, g)
+
                                           'set text position
                                           textLeft = CSng(plot.Legend.Left + plot.Legend.MarginInside(0)) + plot.Legend.Entry(plot.Legend.EntryId).HortText
 

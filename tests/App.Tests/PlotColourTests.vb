@@ -38,7 +38,7 @@ Public Class PlotColourTests
     End Sub
 
     <Fact>
-    Public Sub ViolinLegendLabelShownByGroupsAheadOfAnyOtherEntryGetsItsEntries()
+    Public Sub ViolinLegendLabelShownByGroupsAheadOfAnyOtherEntryGetsItsEntriesAndLineSamples()
         ProcedureRun.SetPlotDefaults()
         Dim violin As LegendRenderer.ViolinPlotStructure
         Try
@@ -67,6 +67,24 @@ Public Class PlotColourTests
             ' Pass 1 counts one entry per group and stores the space on the last group's entry.
             Assert.Equal(2, violin.Legend.NumEntries)
             Assert.Equal(7, violin.Legend.Entry(2).VerticalSpace)
+            ' Passes 2 and 3 as DrawViolinPlot and the plot's drawing run them: each group's entry
+            ' draws its line sample, with or without the group's symbol on it (the line's dim grey
+            ' under these defaults).
+            ReDim violin.Legend.Entry(violin.Legend.NumEntries + 10)
+            Using bmp As New Bitmap(400, 400), g As Graphics = Graphics.FromImage(bmp)
+                violin.Legend.EntryId = 0
+                LegendRenderer.DrawLegend2(2, violin, g)
+                LegendLayout.FitLegendLayout(400, 400, violin.Legend)
+                violin.Legend.EntryId = 0
+                LegendRenderer.DrawLegend2(3, violin, g)
+                Dim linePixels As Integer = 0
+                For y As Integer = 0 To 399
+                    For x As Integer = 0 To 399
+                        If bmp.GetPixel(x, y).ToArgb() = Color.DimGray.ToArgb() Then linePixels += 1
+                    Next
+                Next
+                Assert.True(linePixels > 0, "no line sample with ShowSymbols " & showSymbols)
+            End Using
         Next
     End Sub
 
