@@ -9,7 +9,6 @@ Partial Class TransformEditFrm
     Private Sub InitializeComponent()
         Me.Panel1 = New RenlevoControls.PanelNC()
         Me.Btn_Video = New RenlevoControls.ButtonOrange()
-        Me.CheckBox_Missing = New RenlevoControls.CheckBoxNC()
         Me.Label_ParameterNameTag = New RenlevoControls.LabelNC()
         Me.Label_ParameterName = New RenlevoControls.LabelNC()
         Me.ListBox_Variables = New RenlevoControls.ListBoxNC()
@@ -768,11 +767,6 @@ Partial Class TransformEditFrm
         '
         Me.Controls.Add(Me.TitleLabel)
         '
-        'CheckBox_Missing
-        '
-        Me.CheckBox_Missing.Name = "CheckBox_Missing"
-        Me.Controls.Add(Me.CheckBox_Missing)
-        '
         'cTextBox_Value: the code's name of the formula box
         '
         Me.cTextBox_Value = Me.DescriptionBox
@@ -841,7 +835,6 @@ Partial Class TransformEditFrm
     End Sub
 
 
-    Friend WithEvents CheckBox_Missing As RenlevoControls.CheckBoxNC
     Friend WithEvents cTextBox_Value As System.Windows.Forms.RichTextBox
     Friend WithEvents Label_ParameterNameTag As RenlevoControls.LabelNC
     Friend WithEvents Label_ParameterName As RenlevoControls.LabelNC
